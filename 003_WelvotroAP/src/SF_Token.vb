@@ -1,0 +1,30 @@
+Imports Welvotro.Libs
+Imports Newtonsoft.Json
+Imports RestSharp
+
+Public Class SF_Token
+    Public Property accessToken As String = ""
+    ''' <summary>
+    ''' Posts an empty JSON body. On 200 the token is read from the response. Any other status shows
+    ''' the response body and sets accessToken to "Error".
+    ''' </summary>
+    Public Sub AccessTokenGet()
+        Dim client = New RestClient("https://crm-sandbox.example/services/apexrest/webhook/")
+        Dim request = New RestRequest("accesstoken")
+        With request
+            .Method = Method.POST
+            .AddHeader("Content-Type", "application/json")
+            .AddParameter("application/json", "", ParameterType.RequestBody)
+        End With
+        Dim response As RestResponse = client.Execute(request)
+        If response.StatusCode = System.Net.HttpStatusCode.OK Then
+            Dim mytext = response.Content
+            ' The JSON property must be named accessToken to populate this type.
+            Dim myToken As SF_Token = JsonConvert.DeserializeObject(Of SF_Token)(mytext)
+            accessToken = myToken.accessToken
+        Else
+            Call JS_MsgBox(response.Content, MsgBoxStyle.OkOnly, JS_MsgImage.Information, JS_MsgButton.OK)
+            accessToken = "Error"
+        End If
+    End Sub
+End Class

@@ -1,0 +1,62 @@
+Imports Welvotro.Libs
+Partial Class OM_frmInvoice
+    Inherits JS_Form
+
+    Friend WithEvents DockManager1 As DevExpress.XtraBars.Docking.DockManager
+    Friend WithEvents DockPanel1 As DevExpress.XtraBars.Docking.DockPanel
+    Friend WithEvents DockPanel1_Container As DevExpress.XtraBars.Docking.ControlContainer
+    Friend WithEvents grbList As JS_GroupControl
+    Friend WithEvents JS_FindBar1 As JS_FindBar
+    Friend WithEvents JS_ActionBar1 As JS_ActionBar
+    Friend WithEvents tabList As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents pageList As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents dgcList As JS_GridControl
+    Friend WithEvents dgvList As JS_GridView
+    Friend WithEvents pageDoc As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents tabDetail As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents pageItem As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents flpTools As DevExpress.Utils.FlyoutPanel
+    Friend WithEvents grbTool As Libs.JS_GroupControl
+    Friend WithEvents btnPrice As Libs.JS_Button
+    Friend WithEvents btnItemBal As Libs.JS_Button
+    Friend WithEvents grbBarcode As Libs.JS_GroupControl
+    Friend WithEvents txtOFID As Libs.JS_TextButton
+    Friend WithEvents LabelControl23 As Libs.JS_Label
+    Friend WithEvents btnOFID As Libs.JS_Button
+    Friend WithEvents dgcItem As Libs.JS_GridControl
+    Friend WithEvents dgvItem As Libs.JS_GridView
+    Friend WithEvents tabCommon As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents pageGeneral As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents JS_Label1 As Libs.JS_Label
+    Friend WithEvents cmbDebtAcctID As Libs.JS_Combo
+    Friend WithEvents LabelControl36 As Libs.JS_Label
+    Friend WithEvents cmbiData As Libs.JS_Combo
+    Friend WithEvents txtiDataName As Libs.JS_TextBox
+    Friend WithEvents LabelControl41 As Libs.JS_Label
+    Friend WithEvents cmbVatAcctID As Libs.JS_Combo
+    Friend WithEvents LabelControl37 As Libs.JS_Label
+    Friend WithEvents cldDebtDate As Libs.JS_DateEdit
+    Friend WithEvents LabelControl12 As Libs.JS_Label
+    Friend WithEvents txtObjectName As Libs.JS_TextBox
+    Friend WithEvents cmbPaymentID As Libs.JS_Combo
+    Friend WithEvents LabelControl10 As Libs.JS_Label
+    Friend WithEvents txtiAppName As Libs.JS_TextBox
+    Friend WithEvents btnAutoID As Libs.JS_Button
+    Friend WithEvents txtMRowID As Libs.JS_TextBox
+    Friend WithEvents cldDocumentDate As Libs.JS_DateEdit
+    Friend WithEvents LabelControl9 As Libs.JS_Label
+    Friend WithEvents txtiClosedName As Libs.JS_TextBox
+    Friend WithEvents cmbiClosed As Libs.JS_Combo
+    Friend WithEvents LabelControl8 As Libs.JS_Label
+    Friend WithEvents LabelControl7 As Libs.JS_Label
+    Friend WithEvents cmbiApp As Libs.JS_Combo
+    Friend WithEvents cmbBranchID As Libs.JS_Combo
+    Friend WithEvents LabelControl4 As Libs.JS_Label
+    Friend WithEvents LabelControl2 As Libs.JS_Label
+    Friend WithEvents LabelControl1 As Libs.JS_Label
+    Friend WithEvents txtDocumentID As Libs.JS_TextBox
+    Friend WithEvents lbProjectID As Libs.JS_Label
+    Friend WithEvents pageInv As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents txtInvForm As Libs.JS_TextBox
+    Friend WithEvents JS_Label2 As Libs.JS_Label
+End Class

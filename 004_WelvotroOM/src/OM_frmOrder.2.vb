@@ -1,0 +1,32 @@
+Partial Public Class OM_frmOrder
+    Inherits Welvotro.Libs.JS_Form
+
+    Private WithEvents List As New MM.MM_clsOrder
+    Private WithEvents Frw As New AP.AP_clsFramework
+    Private WithEvents CalcF As New OM_Calc(True)
+    Private WithEvents CalcMS As New AP.AP_QtyCalc
+    Private WithEvents iColor As New AP.AP_iColor
+
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
+    ''' <summary>
+    ''' Clean up any resources being used.
+    ''' </summary>
+    ''' <param name="disposing">true if managed resources should be disposed; otherwise, false.</param>
+    <System.Diagnostics.DebuggerNonUserCode()>
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            ' Managed components are disposed only on explicit disposal, not finalization;
+            ' components is Nothing when the designer added none.
+            If disposing AndAlso (components IsNot Nothing) Then
+                components.Dispose()
+            End If
+        Finally
+            ' In Finally so the base form is still disposed even if disposing components throws.
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+End Class

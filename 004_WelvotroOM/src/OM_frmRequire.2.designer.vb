@@ -1,0 +1,51 @@
+Partial Class OM_frmRequire
+    Inherits Welvotro.Libs.JS_Form
+
+    Friend WithEvents DockManager1 As DevExpress.XtraBars.Docking.DockManager
+    Friend WithEvents DockPanel1 As DevExpress.XtraBars.Docking.DockPanel
+    Friend WithEvents DockPanel1_Container As DevExpress.XtraBars.Docking.ControlContainer
+    Friend WithEvents grbList As Libs.JS_GroupControl
+    Friend WithEvents JS_FindBar1 As Libs.JS_FindBar
+    Friend WithEvents JS_ActionBar1 As Libs.JS_ActionBar
+    Friend WithEvents tabList As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents pageList As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents dgcList As Libs.JS_GridControl
+    Friend WithEvents dgvList As Libs.JS_GridView
+    Friend WithEvents pageDoc As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents tabDetail As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents pageDetail As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents dgcItem As Libs.JS_GridControl
+    Friend WithEvents dgbItem As Libs.JS_GridBand
+    Friend WithEvents JS_PanelControl1 As Libs.JS_PanelControl
+    Friend WithEvents flpTools As DevExpress.Utils.FlyoutPanel
+    Friend WithEvents grbTool As Libs.JS_GroupControl
+    Friend WithEvents btnSumF As Libs.JS_Button
+    Friend WithEvents btnItemBal As Libs.JS_Button
+    Friend WithEvents btnExcel As Libs.JS_Button
+    Friend WithEvents grbBarcode As Libs.JS_GroupControl
+    Friend WithEvents btnCSO As Libs.JS_Button
+    Friend WithEvents txtMPID As Libs.JS_TextButton
+    Friend WithEvents LabelControl23 As Libs.JS_Label
+    Friend WithEvents btnMPID As Libs.JS_Button
+    Friend WithEvents tabEntry As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents pageGeneral As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents prgMR As DevExpress.XtraEditors.ProgressBarControl
+    Friend WithEvents chkIsWrap As Libs.JS_CheckBox
+    Friend WithEvents cmbStageID As Libs.JS_Combo
+    Friend WithEvents LabelControl1 As Libs.JS_Label
+    Friend WithEvents txtObjectName As Libs.JS_TextBox
+    Friend WithEvents LabelControl5 As Libs.JS_Label
+    Friend WithEvents txtiAppName As Libs.JS_TextBox
+    Friend WithEvents LabelControl3 As Libs.JS_Label
+    Friend WithEvents btnAutoID As Libs.JS_Button
+    Friend WithEvents txtMRowID As Libs.JS_TextBox
+    Friend WithEvents cldRequireDate As Libs.JS_DateEdit
+    Friend WithEvents LabelControl9 As Libs.JS_Label
+    Friend WithEvents txtiClosedName As Libs.JS_TextBox
+    Friend WithEvents cmbiClosed As Libs.JS_Combo
+    Friend WithEvents LabelControl8 As Libs.JS_Label
+    Friend WithEvents LabelControl7 As Libs.JS_Label
+    Friend WithEvents cmbiApp As Libs.JS_Combo
+    Friend WithEvents cmbBranchID As Libs.JS_Combo
+    Friend WithEvents LabelControl4 As Libs.JS_Label
+End Class

@@ -1,0 +1,550 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class OM_rptCompareF
+    Inherits Welvotro.Libs.JS_Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(OM_rptCompareF))
+        Me.DockManager1 = New DevExpress.XtraBars.Docking.DockManager(Me.components)
+        Me.DockPanel1 = New DevExpress.XtraBars.Docking.DockPanel
+        Me.DockPanel1_Container = New DevExpress.XtraBars.Docking.ControlContainer
+        Me.lblMsg = New Welvotro.Libs.JS_Label
+        Me.JS_PrintBar1 = New Welvotro.Libs.JS_PrintBar
+        Me.AP_ucStore1 = New Welvotro.AP.AP_ucPrintListed
+        Me.btnView = New Welvotro.Libs.JS_Button
+        Me.AP_OOListed1 = New Welvotro.AP.AP_ucPrintListed
+        Me.AP_ObjListed1 = New Welvotro.AP.AP_ucPrintListed
+        Me.AP_Branch1 = New Welvotro.AP.AP_ucBranch
+        Me.AP_Option31 = New Welvotro.AP.AP_Option3
+        Me.AP_Option21 = New Welvotro.AP.AP_Option2
+        Me.JS_GroupControl1 = New Welvotro.Libs.JS_GroupControl
+        Me.cmbBankAcnoID = New Welvotro.Libs.JS_Combo
+        Me.JS_Label2 = New Welvotro.Libs.JS_Label
+        Me.btnEdit = New Welvotro.Libs.JS_Button
+        Me.cmbSigner = New Welvotro.Libs.JS_Combo
+        Me.JS_Label3 = New Welvotro.Libs.JS_Label
+        Me.nudDay = New Welvotro.Libs.JS_CalcEdit
+        Me.JS_Label1 = New Welvotro.Libs.JS_Label
+        Me.cldDate = New Welvotro.Libs.JS_DateEdit
+        Me.LabelControl1 = New Welvotro.Libs.JS_Label
+        Me.AP_PeriodDate1 = New Welvotro.AP.AP_ucPeriodDate
+        Me.JS_PanelControl1 = New Welvotro.Libs.JS_PanelControl
+        Me.tabGrid = New DevExpress.XtraTab.XtraTabControl
+        Me.pageGrid = New DevExpress.XtraTab.XtraTabPage
+        Me.dgcGrid = New Welvotro.Libs.JS_GridControl
+        Me.dgbGrid = New Welvotro.Libs.JS_GridBand
+        CType(Me.DockManager1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.DockPanel1.SuspendLayout()
+        Me.DockPanel1_Container.SuspendLayout()
+        CType(Me.JS_GroupControl1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.JS_GroupControl1.SuspendLayout()
+        CType(Me.cmbBankAcnoID.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.cmbSigner.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.nudDay.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.cldDate.Properties.CalendarTimeProperties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.cldDate.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.JS_PanelControl1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.JS_PanelControl1.SuspendLayout()
+        CType(Me.tabGrid, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.tabGrid.SuspendLayout()
+        Me.pageGrid.SuspendLayout()
+        CType(Me.dgcGrid, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.dgbGrid, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'DockManager1
+        '
+        Me.DockManager1.DockingOptions.ShowCloseButton = False
+        Me.DockManager1.DockingOptions.ShowMaximizeButton = False
+        Me.DockManager1.Form = Me
+        Me.DockManager1.RootPanels.AddRange(New DevExpress.XtraBars.Docking.DockPanel() {Me.DockPanel1})
+        Me.DockManager1.TopZIndexControls.AddRange(New String() {"DevExpress.XtraBars.BarDockControl", "DevExpress.XtraBars.StandaloneBarDockControl", "System.Windows.Forms.StatusBar", "System.Windows.Forms.MenuStrip", "System.Windows.Forms.StatusStrip", "DevExpress.XtraBars.Ribbon.RibbonStatusBar", "DevExpress.XtraBars.Ribbon.RibbonControl", "DevExpress.XtraBars.Navigation.OfficeNavigationBar", "DevExpress.XtraBars.Navigation.TileNavPane", "DevExpress.XtraBars.TabFormControl"})
+        '
+        'DockPanel1
+        '
+        Me.DockPanel1.Controls.Add(Me.DockPanel1_Container)
+        Me.DockPanel1.Dock = DevExpress.XtraBars.Docking.DockingStyle.Left
+        Me.DockPanel1.ID = New System.Guid("0d30177e-116c-40f5-88ce-65f6e64017c0")
+        Me.DockPanel1.Location = New System.Drawing.Point(3, 3)
+        Me.DockPanel1.Name = "DockPanel1"
+        Me.DockPanel1.Options.AllowDockAsTabbedDocument = False
+        Me.DockPanel1.Options.AllowDockFill = False
+        Me.DockPanel1.Options.ShowCloseButton = False
+        Me.DockPanel1.OriginalSize = New System.Drawing.Size(370, 200)
+        Me.DockPanel1.Size = New System.Drawing.Size(370, 743)
+        Me.DockPanel1.Text = "Tùy chọn in"
+        '
+        'DockPanel1_Container
+        '
+        Me.DockPanel1_Container.AutoScroll = True
+        Me.DockPanel1_Container.Controls.Add(Me.lblMsg)
+        Me.DockPanel1_Container.Controls.Add(Me.JS_PrintBar1)
+        Me.DockPanel1_Container.Controls.Add(Me.AP_ucStore1)
+        Me.DockPanel1_Container.Controls.Add(Me.btnView)
+        Me.DockPanel1_Container.Controls.Add(Me.AP_OOListed1)
+        Me.DockPanel1_Container.Controls.Add(Me.AP_ObjListed1)
+        Me.DockPanel1_Container.Controls.Add(Me.AP_Branch1)
+        Me.DockPanel1_Container.Controls.Add(Me.AP_Option31)
+        Me.DockPanel1_Container.Controls.Add(Me.AP_Option21)
+        Me.DockPanel1_Container.Controls.Add(Me.JS_GroupControl1)
+        Me.DockPanel1_Container.Controls.Add(Me.AP_PeriodDate1)
+        Me.DockPanel1_Container.Location = New System.Drawing.Point(3, 26)
+        Me.DockPanel1_Container.Name = "DockPanel1_Container"
+        Me.DockPanel1_Container.Size = New System.Drawing.Size(363, 714)
+        Me.DockPanel1_Container.TabIndex = 0
+        '
+        'lblMsg
+        '
+        Me.lblMsg.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lblMsg.Appearance.ForeColor = System.Drawing.Color.Red
+        Me.lblMsg.Appearance.Options.UseFont = True
+        Me.lblMsg.Appearance.Options.UseForeColor = True
+        Me.lblMsg.AutoSizeMode = DevExpress.XtraEditors.LabelAutoSizeMode.None
+        Me.lblMsg.Dock = System.Windows.Forms.DockStyle.Top
+        Me.lblMsg.Location = New System.Drawing.Point(0, 454)
+        Me.lblMsg.Name = "lblMsg"
+        Me.lblMsg.Size = New System.Drawing.Size(363, 20)
+        Me.lblMsg.TabIndex = 8
+        '
+        'JS_PrintBar1
+        '
+        Me.JS_PrintBar1.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.JS_PrintBar1.Appearance.Options.UseFont = True
+        Me.JS_PrintBar1.CloseEnable = True
+        Me.JS_PrintBar1.CloseImage = CType(resources.GetObject("JS_PrintBar1.CloseImage"), System.Drawing.Image)
+        Me.JS_PrintBar1.CloseText1 = "Đóng"
+        Me.JS_PrintBar1.CloseVisible = True
+        Me.JS_PrintBar1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.JS_PrintBar1.GridEnable = True
+        Me.JS_PrintBar1.GridHint = "Xem dữ liệu trên lưới (Ctrl+G)"
+        Me.JS_PrintBar1.GridImage = CType(resources.GetObject("JS_PrintBar1.GridImage"), System.Drawing.Image)
+        Me.JS_PrintBar1.GridText1 = "Xem lưới"
+        Me.JS_PrintBar1.GridVisible = True
+        Me.JS_PrintBar1.Location = New System.Drawing.Point(0, 414)
+        Me.JS_PrintBar1.Msg = ""
+        Me.JS_PrintBar1.Name = "JS_PrintBar1"
+        Me.JS_PrintBar1.Padding = New System.Windows.Forms.Padding(2)
+        Me.JS_PrintBar1.PivotEnable = True
+        Me.JS_PrintBar1.PivotHint = "Xem dữ liệu trên lưới (Ctrl+G)"
+        Me.JS_PrintBar1.PivotImage = CType(resources.GetObject("JS_PrintBar1.PivotImage"), System.Drawing.Image)
+        Me.JS_PrintBar1.PivotText1 = "Pivot"
+        Me.JS_PrintBar1.PivotVisible = True
+        Me.JS_PrintBar1.PrintEnable = True
+        Me.JS_PrintBar1.PrintHint = "Xem trước khi in (Ctrl+I)"
+        Me.JS_PrintBar1.PrintImage = CType(resources.GetObject("JS_PrintBar1.PrintImage"), System.Drawing.Image)
+        Me.JS_PrintBar1.PrintText1 = "Xem In"
+        Me.JS_PrintBar1.PrintVisible = True
+        Me.JS_PrintBar1.Size = New System.Drawing.Size(363, 40)
+        Me.JS_PrintBar1.TabIndex = 6
+        '
+        'AP_ucStore1
+        '
+        Me.AP_ucStore1.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.AP_ucStore1.Appearance.Options.UseFont = True
+        Me.AP_ucStore1.ButtonChecked = False
+        Me.AP_ucStore1.ButtonVisible = False
+        Me.AP_ucStore1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.AP_ucStore1.IsAllowEdit = DevExpress.XtraEditors.Controls.TextEditStyles.Standard
+        Me.AP_ucStore1.IsAllowListed = True
+        Me.AP_ucStore1.Location = New System.Drawing.Point(0, 374)
+        Me.AP_ucStore1.Name = "AP_ucStore1"
+        Me.AP_ucStore1.Padding = New System.Windows.Forms.Padding(2)
+        Me.AP_ucStore1.Size = New System.Drawing.Size(363, 40)
+        Me.AP_ucStore1.TabIndex = 10
+        Me.AP_ucStore1.TextTitle = "Kho nguyên liệu GC:"
+        '
+        'btnView
+        '
+        Me.btnView.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.btnView.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnView.Appearance.Options.UseFont = True
+        Me.btnView.DropDownArrowStyle = DevExpress.XtraEditors.DropDownArrowStyle.Hide
+        Me.btnView.ImageOptions.Image = CType(resources.GetObject("btnView.ImageOptions.Image"), System.Drawing.Image)
+        Me.btnView.IsCanEdit = False
+        Me.btnView.Location = New System.Drawing.Point(331, 685)
+        Me.btnView.MenuStrip = Nothing
+        Me.btnView.Name = "btnView"
+        Me.btnView.Size = New System.Drawing.Size(23, 23)
+        Me.btnView.TabIndex = 9
+        '
+        'AP_OOListed1
+        '
+        Me.AP_OOListed1.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.AP_OOListed1.Appearance.Options.UseFont = True
+        Me.AP_OOListed1.ButtonChecked = False
+        Me.AP_OOListed1.ButtonVisible = False
+        Me.AP_OOListed1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.AP_OOListed1.Enabled = False
+        Me.AP_OOListed1.IsAllowEdit = DevExpress.XtraEditors.Controls.TextEditStyles.Standard
+        Me.AP_OOListed1.IsAllowListed = True
+        Me.AP_OOListed1.Location = New System.Drawing.Point(0, 334)
+        Me.AP_OOListed1.Name = "AP_OOListed1"
+        Me.AP_OOListed1.Padding = New System.Windows.Forms.Padding(2)
+        Me.AP_OOListed1.Size = New System.Drawing.Size(363, 40)
+        Me.AP_OOListed1.TabIndex = 5
+        Me.AP_OOListed1.TextTitle = "Đơn đặt hàng GC"
+        '
+        'AP_ObjListed1
+        '
+        Me.AP_ObjListed1.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.AP_ObjListed1.Appearance.Options.UseFont = True
+        Me.AP_ObjListed1.ButtonChecked = False
+        Me.AP_ObjListed1.ButtonVisible = False
+        Me.AP_ObjListed1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.AP_ObjListed1.IsAllowEdit = DevExpress.XtraEditors.Controls.TextEditStyles.Standard
+        Me.AP_ObjListed1.IsAllowListed = True
+        Me.AP_ObjListed1.Location = New System.Drawing.Point(0, 294)
+        Me.AP_ObjListed1.Name = "AP_ObjListed1"
+        Me.AP_ObjListed1.Padding = New System.Windows.Forms.Padding(2)
+        Me.AP_ObjListed1.Size = New System.Drawing.Size(363, 40)
+        Me.AP_ObjListed1.TabIndex = 4
+        Me.AP_ObjListed1.TextTitle = "Đối tượng gia công"
+        '
+        'AP_Branch1
+        '
+        Me.AP_Branch1.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.AP_Branch1.Appearance.Options.UseFont = True
+        Me.AP_Branch1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.AP_Branch1.IsAllowEdit = DevExpress.XtraEditors.Controls.TextEditStyles.Standard
+        Me.AP_Branch1.IsAllowListed = True
+        Me.AP_Branch1.IsBranch = False
+        Me.AP_Branch1.IsBranchEnable = True
+        Me.AP_Branch1.Location = New System.Drawing.Point(0, 254)
+        Me.AP_Branch1.Name = "AP_Branch1"
+        Me.AP_Branch1.Padding = New System.Windows.Forms.Padding(2)
+        Me.AP_Branch1.Size = New System.Drawing.Size(363, 40)
+        Me.AP_Branch1.TabIndex = 3
+        Me.AP_Branch1.TextCheck = ""
+        Me.AP_Branch1.TextEnable = True
+        Me.AP_Branch1.TextTitle = "Đơn vị"
+        '
+        'AP_Option31
+        '
+        Me.AP_Option31.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.AP_Option31.Appearance.Options.UseFont = True
+        Me.AP_Option31.Dock = System.Windows.Forms.DockStyle.Top
+        Me.AP_Option31.Enabled1 = True
+        Me.AP_Option31.Enabled2 = True
+        Me.AP_Option31.Enabled3 = True
+        Me.AP_Option31.ItemsLayout = DevExpress.XtraEditors.RadioGroupItemsLayout.[Default]
+        Me.AP_Option31.Location = New System.Drawing.Point(0, 200)
+        Me.AP_Option31.Name = "AP_Option31"
+        Me.AP_Option31.Size = New System.Drawing.Size(363, 54)
+        Me.AP_Option31.TabIndex = 7
+        Me.AP_Option31.Text1Opt1 = "Kho gia công"
+        Me.AP_Option31.Text1Opt2 = "Kho ký gửi"
+        Me.AP_Option31.Text1Opt3 = "Cả hai"
+        Me.AP_Option31.Text1Title = "Nguyên liệu lấy ở kho:"
+        Me.AP_Option31.Value = CType(1, Byte)
+        '
+        'AP_Option21
+        '
+        Me.AP_Option21.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.AP_Option21.Appearance.Options.UseFont = True
+        Me.AP_Option21.Dock = System.Windows.Forms.DockStyle.Top
+        Me.AP_Option21.ItemsLayout = DevExpress.XtraEditors.RadioGroupItemsLayout.Columns
+        Me.AP_Option21.Location = New System.Drawing.Point(0, 146)
+        Me.AP_Option21.Name = "AP_Option21"
+        Me.AP_Option21.Size = New System.Drawing.Size(363, 54)
+        Me.AP_Option21.TabIndex = 2
+        Me.AP_Option21.Text1Opt1 = "Đối tượng gia công"
+        Me.AP_Option21.Text1Opt2 = "Đơn đặt hàng gia công"
+        Me.AP_Option21.Text1Title = "Đối chiếu theo"
+        Me.AP_Option21.Value = CType(1, Byte)
+        '
+        'JS_GroupControl1
+        '
+        Me.JS_GroupControl1.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.JS_GroupControl1.Appearance.Options.UseFont = True
+        Me.JS_GroupControl1.AppearanceCaption.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.JS_GroupControl1.AppearanceCaption.Options.UseFont = True
+        Me.JS_GroupControl1.Controls.Add(Me.cmbBankAcnoID)
+        Me.JS_GroupControl1.Controls.Add(Me.JS_Label2)
+        Me.JS_GroupControl1.Controls.Add(Me.btnEdit)
+        Me.JS_GroupControl1.Controls.Add(Me.cmbSigner)
+        Me.JS_GroupControl1.Controls.Add(Me.JS_Label3)
+        Me.JS_GroupControl1.Controls.Add(Me.nudDay)
+        Me.JS_GroupControl1.Controls.Add(Me.JS_Label1)
+        Me.JS_GroupControl1.Controls.Add(Me.cldDate)
+        Me.JS_GroupControl1.Controls.Add(Me.LabelControl1)
+        Me.JS_GroupControl1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.JS_GroupControl1.IsCanEdit = False
+        Me.JS_GroupControl1.Location = New System.Drawing.Point(0, 40)
+        Me.JS_GroupControl1.Name = "JS_GroupControl1"
+        Me.JS_GroupControl1.Size = New System.Drawing.Size(363, 106)
+        Me.JS_GroupControl1.TabIndex = 1
+        Me.JS_GroupControl1.Text = "Thông tin in đối chiếu"
+        Me.JS_GroupControl1.Value = CType(0, Byte)
+        '
+        'cmbBankAcnoID
+        '
+        Me.cmbBankAcnoID.EditValue = ""
+        Me.cmbBankAcnoID.EnterMoveNextControl = True
+        Me.cmbBankAcnoID.IsCanEdit = False
+        Me.cmbBankAcnoID.IsMenuHide = False
+        Me.cmbBankAcnoID.Location = New System.Drawing.Point(104, 76)
+        Me.cmbBankAcnoID.Name = "cmbBankAcnoID"
+        Me.cmbBankAcnoID.Properties.AcceptEditorTextAsNewValue = DevExpress.Utils.DefaultBoolean.[False]
+        Me.cmbBankAcnoID.Properties.AllowDropDownWhenReadOnly = DevExpress.Utils.DefaultBoolean.[True]
+        Me.cmbBankAcnoID.Properties.AllowNullInput = DevExpress.Utils.DefaultBoolean.[True]
+        Me.cmbBankAcnoID.Properties.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cmbBankAcnoID.Properties.Appearance.Options.UseFont = True
+        Me.cmbBankAcnoID.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
+        Me.cmbBankAcnoID.Properties.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
+        Me.cmbBankAcnoID.Properties.DropDownRows = 10
+        Me.cmbBankAcnoID.Properties.UseDropDownRowsAsMaxCount = True
+        Me.cmbBankAcnoID.Size = New System.Drawing.Size(179, 20)
+        Me.cmbBankAcnoID.TabIndex = 8
+        Me.cmbBankAcnoID.ToolTip = "Nhấn chuột phải để gọi menu"
+        '
+        'JS_Label2
+        '
+        Me.JS_Label2.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.JS_Label2.Appearance.Options.UseFont = True
+        Me.JS_Label2.Location = New System.Drawing.Point(14, 79)
+        Me.JS_Label2.Name = "JS_Label2"
+        Me.JS_Label2.Size = New System.Drawing.Size(77, 14)
+        Me.JS_Label2.TabIndex = 7
+        Me.JS_Label2.Text = "Tài khoản NH:"
+        '
+        'btnEdit
+        '
+        Me.btnEdit.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnEdit.Appearance.Options.UseFont = True
+        Me.btnEdit.DropDownArrowStyle = DevExpress.XtraEditors.DropDownArrowStyle.Hide
+        Me.btnEdit.IsCanEdit = False
+        Me.btnEdit.Location = New System.Drawing.Point(263, 53)
+        Me.btnEdit.MenuStrip = Nothing
+        Me.btnEdit.Name = "btnEdit"
+        Me.btnEdit.Size = New System.Drawing.Size(20, 20)
+        Me.btnEdit.TabIndex = 6
+        Me.btnEdit.Text = "..."
+        '
+        'cmbSigner
+        '
+        Me.cmbSigner.EditValue = ""
+        Me.cmbSigner.EnterMoveNextControl = True
+        Me.cmbSigner.IsCanEdit = False
+        Me.cmbSigner.IsMenuHide = False
+        Me.cmbSigner.Location = New System.Drawing.Point(104, 53)
+        Me.cmbSigner.Name = "cmbSigner"
+        Me.cmbSigner.Properties.AcceptEditorTextAsNewValue = DevExpress.Utils.DefaultBoolean.[False]
+        Me.cmbSigner.Properties.AllowDropDownWhenReadOnly = DevExpress.Utils.DefaultBoolean.[True]
+        Me.cmbSigner.Properties.AllowNullInput = DevExpress.Utils.DefaultBoolean.[True]
+        Me.cmbSigner.Properties.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cmbSigner.Properties.Appearance.Options.UseFont = True
+        Me.cmbSigner.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
+        Me.cmbSigner.Properties.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
+        Me.cmbSigner.Properties.DropDownRows = 10
+        Me.cmbSigner.Properties.UseDropDownRowsAsMaxCount = True
+        Me.cmbSigner.Size = New System.Drawing.Size(155, 20)
+        Me.cmbSigner.TabIndex = 5
+        Me.cmbSigner.ToolTip = "Nhấn chuột phải để gọi menu"
+        '
+        'JS_Label3
+        '
+        Me.JS_Label3.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.JS_Label3.Appearance.Options.UseFont = True
+        Me.JS_Label3.Location = New System.Drawing.Point(14, 56)
+        Me.JS_Label3.Name = "JS_Label3"
+        Me.JS_Label3.Size = New System.Drawing.Size(82, 14)
+        Me.JS_Label3.TabIndex = 4
+        Me.JS_Label3.Text = "Người đại diện:"
+        '
+        'nudDay
+        '
+        Me.nudDay.EditValue = New Decimal(New Integer() {0, 0, 0, 0})
+        Me.nudDay.EnterMoveNextControl = True
+        Me.nudDay.FormatString = "N0"
+        Me.nudDay.IsCanEdit = False
+        Me.nudDay.Location = New System.Drawing.Point(303, 30)
+        Me.nudDay.MaxValue = New Decimal(New Integer() {1, 0, 0, -2147483648})
+        Me.nudDay.MinValue = New Decimal(New Integer() {0, 0, 0, 0})
+        Me.nudDay.Name = "nudDay"
+        Me.nudDay.Properties.AllowNullInput = DevExpress.Utils.DefaultBoolean.[False]
+        Me.nudDay.Properties.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.nudDay.Properties.Appearance.Options.UseFont = True
+        Me.nudDay.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
+        Me.nudDay.Properties.DisplayFormat.FormatString = "N0"
+        Me.nudDay.Properties.DisplayFormat.FormatType = DevExpress.Utils.FormatType.Numeric
+        Me.nudDay.Properties.EditFormat.FormatString = "N0"
+        Me.nudDay.Properties.EditFormat.FormatType = DevExpress.Utils.FormatType.Numeric
+        Me.nudDay.Properties.ShowCloseButton = True
+        Me.nudDay.Size = New System.Drawing.Size(45, 20)
+        Me.nudDay.TabIndex = 3
+        '
+        'JS_Label1
+        '
+        Me.JS_Label1.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.JS_Label1.Appearance.Options.UseFont = True
+        Me.JS_Label1.Location = New System.Drawing.Point(200, 33)
+        Me.JS_Label1.Name = "JS_Label1"
+        Me.JS_Label1.Size = New System.Drawing.Size(97, 14)
+        Me.JS_Label1.TabIndex = 2
+        Me.JS_Label1.Text = "Hạn gửi phản hồi:"
+        '
+        'cldDate
+        '
+        Me.cldDate.EditValue = New Date(CType(0, Long))
+        Me.cldDate.EnterMoveNextControl = True
+        Me.cldDate.IsCanEdit = False
+        Me.cldDate.Location = New System.Drawing.Point(104, 30)
+        Me.cldDate.Name = "cldDate"
+        Me.cldDate.Properties.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cldDate.Properties.Appearance.Options.UseFont = True
+        Me.cldDate.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
+        Me.cldDate.Properties.CalendarTimeProperties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
+        Me.cldDate.Properties.Mask.MaskType = DevExpress.XtraEditors.Mask.MaskType.DateTimeAdvancingCaret
+        Me.cldDate.Size = New System.Drawing.Size(90, 20)
+        Me.cldDate.TabIndex = 1
+        '
+        'LabelControl1
+        '
+        Me.LabelControl1.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.LabelControl1.Appearance.Options.UseFont = True
+        Me.LabelControl1.Location = New System.Drawing.Point(14, 33)
+        Me.LabelControl1.Name = "LabelControl1"
+        Me.LabelControl1.Size = New System.Drawing.Size(84, 14)
+        Me.LabelControl1.TabIndex = 0
+        Me.LabelControl1.Text = "Ngày đối chiếu:"
+        '
+        'AP_PeriodDate1
+        '
+        Me.AP_PeriodDate1.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.AP_PeriodDate1.Appearance.Options.UseFont = True
+        Me.AP_PeriodDate1.Date1Enable = True
+        Me.AP_PeriodDate1.Date2Enable = True
+        Me.AP_PeriodDate1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.AP_PeriodDate1.iPeriodic = CType(0, Byte)
+        Me.AP_PeriodDate1.iRange = CType(0, Byte)
+        Me.AP_PeriodDate1.Location = New System.Drawing.Point(0, 0)
+        Me.AP_PeriodDate1.Name = "AP_PeriodDate1"
+        Me.AP_PeriodDate1.Padding = New System.Windows.Forms.Padding(2)
+        Me.AP_PeriodDate1.PeriodIDEnable = True
+        Me.AP_PeriodDate1.PeriodTitle = "Thời gian:"
+        Me.AP_PeriodDate1.Size = New System.Drawing.Size(363, 40)
+        Me.AP_PeriodDate1.TabIndex = 0
+        '
+        'JS_PanelControl1
+        '
+        Me.JS_PanelControl1.Controls.Add(Me.tabGrid)
+        Me.JS_PanelControl1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.JS_PanelControl1.IsCanEdit = False
+        Me.JS_PanelControl1.Location = New System.Drawing.Point(373, 3)
+        Me.JS_PanelControl1.Name = "JS_PanelControl1"
+        Me.JS_PanelControl1.Size = New System.Drawing.Size(708, 743)
+        Me.JS_PanelControl1.TabIndex = 0
+        Me.JS_PanelControl1.Value = CType(0, Byte)
+        '
+        'tabGrid
+        '
+        Me.tabGrid.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.tabGrid.Location = New System.Drawing.Point(2, 2)
+        Me.tabGrid.Name = "tabGrid"
+        Me.tabGrid.SelectedTabPage = Me.pageGrid
+        Me.tabGrid.Size = New System.Drawing.Size(704, 739)
+        Me.tabGrid.TabIndex = 1
+        Me.tabGrid.TabPages.AddRange(New DevExpress.XtraTab.XtraTabPage() {Me.pageGrid})
+        '
+        'pageGrid
+        '
+        Me.pageGrid.Controls.Add(Me.dgcGrid)
+        Me.pageGrid.Name = "pageGrid"
+        Me.pageGrid.Size = New System.Drawing.Size(702, 713)
+        Me.pageGrid.Text = "Xem lưới"
+        '
+        'dgcGrid
+        '
+        Me.dgcGrid.Location = New System.Drawing.Point(54, 55)
+        Me.dgcGrid.MainView = Me.dgbGrid
+        Me.dgcGrid.Name = "dgcGrid"
+        Me.dgcGrid.Size = New System.Drawing.Size(489, 226)
+        Me.dgcGrid.TabIndex = 0
+        Me.dgcGrid.ViewCollection.AddRange(New DevExpress.XtraGrid.Views.Base.BaseView() {Me.dgbGrid})
+        '
+        'dgbGrid
+        '
+        Me.dgbGrid.GridControl = Me.dgcGrid
+        Me.dgbGrid.IsCustomSelection = False
+        Me.dgbGrid.Name = "dgbGrid"
+        '
+        'OM_rptCompareF
+        '
+        Me.Appearance.Options.UseFont = True
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(7.0!, 14.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(1084, 749)
+        Me.Controls.Add(Me.JS_PanelControl1)
+        Me.Controls.Add(Me.DockPanel1)
+        Me.Name = "OM_rptCompareF"
+        Me.Text = "Gửi gia công: Đối chiếu gia công"
+        CType(Me.DockManager1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.DockPanel1.ResumeLayout(False)
+        Me.DockPanel1_Container.ResumeLayout(False)
+        CType(Me.JS_GroupControl1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.JS_GroupControl1.ResumeLayout(False)
+        Me.JS_GroupControl1.PerformLayout()
+        CType(Me.cmbBankAcnoID.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.cmbSigner.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.nudDay.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.cldDate.Properties.CalendarTimeProperties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.cldDate.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.JS_PanelControl1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.JS_PanelControl1.ResumeLayout(False)
+        CType(Me.tabGrid, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.tabGrid.ResumeLayout(False)
+        Me.pageGrid.ResumeLayout(False)
+        CType(Me.dgcGrid, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.dgbGrid, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents DockManager1 As DevExpress.XtraBars.Docking.DockManager
+    Friend WithEvents DockPanel1 As DevExpress.XtraBars.Docking.DockPanel
+    Friend WithEvents DockPanel1_Container As DevExpress.XtraBars.Docking.ControlContainer
+    Friend WithEvents JS_PanelControl1 As Welvotro.Libs.JS_PanelControl
+    Friend WithEvents dgcGrid As Welvotro.Libs.JS_GridControl
+    Friend WithEvents dgbGrid As Welvotro.Libs.JS_GridBand
+    Friend WithEvents tabGrid As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents pageGrid As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents JS_PrintBar1 As Welvotro.Libs.JS_PrintBar
+    Friend WithEvents AP_OOListed1 As Welvotro.AP.AP_ucPrintListed
+    Friend WithEvents AP_ObjListed1 As Welvotro.AP.AP_ucPrintListed
+    Friend WithEvents AP_Branch1 As Welvotro.AP.AP_ucBranch
+    Friend WithEvents AP_Option21 As Welvotro.AP.AP_Option2
+    Friend WithEvents JS_GroupControl1 As Welvotro.Libs.JS_GroupControl
+    Friend WithEvents cmbBankAcnoID As Welvotro.Libs.JS_Combo
+    Friend WithEvents JS_Label2 As Welvotro.Libs.JS_Label
+    Friend WithEvents btnEdit As Welvotro.Libs.JS_Button
+    Friend WithEvents cmbSigner As Welvotro.Libs.JS_Combo
+    Friend WithEvents JS_Label3 As Welvotro.Libs.JS_Label
+    Friend WithEvents nudDay As Welvotro.Libs.JS_CalcEdit
+    Friend WithEvents JS_Label1 As Welvotro.Libs.JS_Label
+    Friend WithEvents cldDate As Welvotro.Libs.JS_DateEdit
+    Friend WithEvents LabelControl1 As Welvotro.Libs.JS_Label
+    Friend WithEvents AP_PeriodDate1 As Welvotro.AP.AP_ucPeriodDate
+    Friend WithEvents AP_Option31 As Welvotro.AP.AP_Option3
+    Friend WithEvents lblMsg As Welvotro.Libs.JS_Label
+    Friend WithEvents btnView As Welvotro.Libs.JS_Button
+    Friend WithEvents AP_ucStore1 As Welvotro.AP.AP_ucPrintListed
+
+End Class

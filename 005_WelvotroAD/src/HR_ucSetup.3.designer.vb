@@ -1,0 +1,4 @@
+Partial Class HR_ucSetup
+    Inherits DevExpress.XtraEditors.XtraUserControl
+
+End Class

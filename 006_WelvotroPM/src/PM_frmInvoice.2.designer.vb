@@ -1,0 +1,57 @@
+Partial Class PM_frmInvoice
+    Inherits Libs.JS_Form
+
+    Friend WithEvents DockManager1 As DevExpress.XtraBars.Docking.DockManager
+    Friend WithEvents DockPanel1 As DevExpress.XtraBars.Docking.DockPanel
+    Friend WithEvents DockPanel1_Container As DevExpress.XtraBars.Docking.ControlContainer
+    Friend WithEvents grbList As Libs.JS_GroupControl
+    Friend WithEvents JS_FindBar1 As Libs.JS_FindBar
+    Friend WithEvents JS_ActionBar1 As Libs.JS_ActionBar
+    Friend WithEvents tabList As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents pageList As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents flpTools As DevExpress.Utils.FlyoutPanel
+    Friend WithEvents grbTool As Libs.JS_GroupControl
+    Friend WithEvents btnDebtBal As Libs.JS_Button
+    Friend WithEvents grbBarcode As Libs.JS_GroupControl
+    Friend WithEvents txtPIID As Libs.JS_TextButton
+    Friend WithEvents LabelControl23 As Libs.JS_Label
+    Friend WithEvents btnPIID As Libs.JS_Button
+    Friend WithEvents pageItem As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents dgcItem As Libs.JS_GridControl
+    Friend WithEvents dgvItem As Libs.JS_GridView
+    Friend WithEvents dgcList As Libs.JS_GridControl
+    Friend WithEvents dgvList As Libs.JS_GridView
+    Friend WithEvents pageDoc As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents tabDetail As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents tabCommon As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents pageGeneral As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents JS_Label1 As Libs.JS_Label
+    Friend WithEvents cmbDebtAcctID As Libs.JS_Combo
+    Friend WithEvents LabelControl36 As Libs.JS_Label
+    Friend WithEvents LabelControl42 As Libs.JS_Label
+    Friend WithEvents cmbiData As Libs.JS_Combo
+    Friend WithEvents txtiDataName As Libs.JS_TextBox
+    Friend WithEvents lbliData As Libs.JS_Label
+    Friend WithEvents cmbVatAcctID As Libs.JS_Combo
+    Friend WithEvents LabelControl37 As Libs.JS_Label
+    Friend WithEvents cldDebtDate As Libs.JS_DateEdit
+    Friend WithEvents LabelControl12 As Libs.JS_Label
+    Friend WithEvents txtDebtObjName As Libs.JS_TextBox
+    Friend WithEvents LabelControl21 As Libs.JS_Label
+    Friend WithEvents btnRate As Libs.JS_Button
+    Friend WithEvents txtObjectName As Libs.JS_TextBox
+    Friend WithEvents nudOrglRate As Libs.JS_CalcEdit
+    Friend WithEvents cmbOrglID As Libs.JS_Combo
+    Friend WithEvents LabelControl6 As Libs.JS_Label
+    Friend WithEvents cmbPaymentID As Libs.JS_Combo
+    Friend WithEvents LabelControl10 As Libs.JS_Label
+    Friend WithEvents txtiAppName As Libs.JS_TextBox
+    Friend WithEvents btnAutoID As Libs.JS_Button
+    Friend WithEvents txtMRowID As Libs.JS_TextBox
+    Friend WithEvents cldDocumentDate As Libs.JS_DateEdit
+    Friend WithEvents LabelControl9 As Libs.JS_Label
+    Friend WithEvents txtiClosedName As Libs.JS_TextBox
+    Friend WithEvents cmbiClosed As Libs.JS_Combo
+    Friend WithEvents LabelControl8 As Libs.JS_Label
+    Friend WithEvents LabelControl7 As Libs.JS_Label
+End Class

@@ -1,0 +1,49 @@
+Partial Class PM_frmOrder
+    Inherits Welvotro.Libs.JS_Form
+
+    Friend WithEvents DockManager1 As DevExpress.XtraBars.Docking.DockManager
+    Friend WithEvents DockPanel1 As DevExpress.XtraBars.Docking.DockPanel
+    Friend WithEvents DockPanel1_Container As DevExpress.XtraBars.Docking.ControlContainer
+    Friend WithEvents grbList As Welvotro.Libs.JS_GroupControl
+    Friend WithEvents JS_FindBar1 As Welvotro.Libs.JS_FindBar
+    Friend WithEvents JS_ActionBar1 As Welvotro.Libs.JS_ActionBar
+    Friend WithEvents tabList As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents pageList As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents flpTools As DevExpress.Utils.FlyoutPanel
+    Friend WithEvents grbTool As Welvotro.Libs.JS_GroupControl
+    Friend WithEvents btnGet As Welvotro.Libs.JS_Button
+    Friend WithEvents btnMulti As Welvotro.Libs.JS_Button
+    Friend WithEvents btnDebtBal As Welvotro.Libs.JS_Button
+    Friend WithEvents btnPrice As Welvotro.Libs.JS_Button
+    Friend WithEvents btnItemBal As Welvotro.Libs.JS_Button
+    Friend WithEvents btnExcel As Welvotro.Libs.JS_Button
+    Friend WithEvents grbBarcode As Welvotro.Libs.JS_GroupControl
+    Friend WithEvents btnCSO As Welvotro.Libs.JS_Button
+    Friend WithEvents txtMPID As Welvotro.Libs.JS_TextButton
+    Friend WithEvents LabelControl19 As Welvotro.Libs.JS_Label
+    Friend WithEvents btnMPID As Welvotro.Libs.JS_Button
+    Friend WithEvents txtSOID As Welvotro.Libs.JS_TextButton
+    Friend WithEvents LabelControl12 As Welvotro.Libs.JS_Label
+    Friend WithEvents btnSOID As Welvotro.Libs.JS_Button
+    Friend WithEvents txtPRID As Welvotro.Libs.JS_TextButton
+    Friend WithEvents txtPOID As Welvotro.Libs.JS_TextButton
+    Friend WithEvents LabelControl23 As Welvotro.Libs.JS_Label
+    Friend WithEvents btnPOID As Welvotro.Libs.JS_Button
+    Friend WithEvents LabelControl22 As Welvotro.Libs.JS_Label
+    Friend WithEvents btnPRID As Welvotro.Libs.JS_Button
+    Friend WithEvents pageItem As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents dgcItem As Welvotro.Libs.JS_GridControl
+    Friend WithEvents dgbItem As Welvotro.Libs.JS_GridBand
+    Friend WithEvents JS_PanelControl1 As Welvotro.Libs.JS_PanelControl
+    Friend WithEvents btnCalc As Welvotro.Libs.JS_Button
+    Friend WithEvents nudFactor1 As Welvotro.Libs.JS_CalcEdit
+    Friend WithEvents JS_Label2 As Welvotro.Libs.JS_Label
+    Friend WithEvents txtUMID2 As Welvotro.Libs.JS_TextBox
+    Friend WithEvents LabelControl48 As Welvotro.Libs.JS_Label
+    Friend WithEvents txtUMID1 As Welvotro.Libs.JS_TextBox
+    Friend WithEvents LabelControl47 As Welvotro.Libs.JS_Label
+    Friend WithEvents txtUMID As Welvotro.Libs.JS_TextBox
+    Friend WithEvents LabelControl46 As Welvotro.Libs.JS_Label
+    Friend WithEvents txtItemID As Welvotro.Libs.JS_TextBox
+    Friend WithEvents LabelControl45 As Welvotro.Libs.JS_Label
+End Class

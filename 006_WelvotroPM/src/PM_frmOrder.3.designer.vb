@@ -1,0 +1,64 @@
+Imports Welvotro.Libs
+Partial Class PM_frmOrder
+    Inherits JS_Form
+
+    Friend WithEvents dgcList As Libs.JS_GridControl
+    Friend WithEvents dgvList As Libs.JS_GridView
+    Friend WithEvents pageDoc As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents tabDetail As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents pageTax As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents dgcTax As Libs.JS_GridControl
+    Friend WithEvents dgbTax As Libs.JS_GridBand
+    Friend WithEvents tabEntry As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents pageGeneral As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents btnObjID2 As Libs.JS_Button
+    Friend WithEvents btnObjID1 As Libs.JS_Button
+    Friend WithEvents prgPO As DevExpress.XtraEditors.ProgressBarControl
+    Friend WithEvents chkIsParent As Libs.JS_CheckBox
+    Friend WithEvents txtObjectName2 As Libs.JS_TextBox
+    Friend WithEvents LabelControl21 As Libs.JS_Label
+    Friend WithEvents btnRate As Libs.JS_Button
+    Friend WithEvents txtStaffName As Libs.JS_TextBox
+    Friend WithEvents txtObjectName1 As Libs.JS_TextBox
+    Friend WithEvents nudOrglRate As Libs.JS_CalcEdit
+    Friend WithEvents cmbOrglID As Libs.JS_Combo
+    Friend WithEvents LabelControl6 As Libs.JS_Label
+    Friend WithEvents cmbPaymentID As Libs.JS_Combo
+    Friend WithEvents LabelControl10 As Libs.JS_Label
+    Friend WithEvents LabelControl5 As Libs.JS_Label
+    Friend WithEvents txtiAppName As Libs.JS_TextBox
+    Friend WithEvents LabelControl3 As Libs.JS_Label
+    Friend WithEvents btnAutoID As Libs.JS_Button
+    Friend WithEvents txtMRowID As Libs.JS_TextBox
+    Friend WithEvents cldOrderDate As Libs.JS_DateEdit
+    Friend WithEvents LabelControl9 As Libs.JS_Label
+    Friend WithEvents txtiClosedName As Libs.JS_TextBox
+    Friend WithEvents cmbiClosed As Libs.JS_Combo
+    Friend WithEvents LabelControl8 As Libs.JS_Label
+    Friend WithEvents LabelControl7 As Libs.JS_Label
+    Friend WithEvents cmbiApp As Libs.JS_Combo
+    Friend WithEvents cmbBranchID As Libs.JS_Combo
+    Friend WithEvents LabelControl4 As Libs.JS_Label
+    Friend WithEvents LabelControl2 As Libs.JS_Label
+    Friend WithEvents LabelControl1 As Libs.JS_Label
+    Friend WithEvents txtOrderID As Libs.JS_TextBox
+    Friend WithEvents lbProjectID As Libs.JS_Label
+    Friend WithEvents pageDev As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents btnContent As Libs.JS_Button
+    Friend WithEvents txtQuotationNo As Libs.JS_TextBox
+    Friend WithEvents LabelControl18 As Libs.JS_Label
+    Friend WithEvents txtDevAddr As Libs.JS_MemoText
+    Friend WithEvents txtDevMobile As Libs.JS_TextBox
+    Friend WithEvents LabelControl17 As Libs.JS_Label
+    Friend WithEvents txtDevTel As Libs.JS_TextBox
+    Friend WithEvents LabelControl16 As Libs.JS_Label
+    Friend WithEvents txtDevReceiver As Libs.JS_TextBox
+    Friend WithEvents LabelControl15 As Libs.JS_Label
+    Friend WithEvents txtDevDriver As Libs.JS_TextBox
+    Friend WithEvents LabelControl14 As Libs.JS_Label
+    Friend WithEvents txtDevShipper As Libs.JS_TextBox
+    Friend WithEvents LabelControl11 As Libs.JS_Label
+    Friend WithEvents btnSum As Libs.JS_Button
+    Friend WithEvents txtPCID As Libs.JS_TextButton
+    Friend WithEvents JS_Label1 As Libs.JS_Label
+End Class

@@ -1,0 +1,4 @@
+Partial Class PM_frmReceive
+    Inherits Welvotro.Libs.JS_Form
+
+End Class

@@ -1,0 +1,51 @@
+Partial Class PM_frmReturn
+    Inherits Libs.JS_Form
+
+    Friend WithEvents DockManager1 As DevExpress.XtraBars.Docking.DockManager
+    Friend WithEvents DockPanel1 As DevExpress.XtraBars.Docking.DockPanel
+    Friend WithEvents DockPanel1_Container As DevExpress.XtraBars.Docking.ControlContainer
+    Friend WithEvents grbList As Libs.JS_GroupControl
+    Friend WithEvents JS_FindBar1 As Libs.JS_FindBar
+    Friend WithEvents JS_ActionBar1 As Libs.JS_ActionBar
+    Friend WithEvents tabList As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents pageList As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents flpTools As DevExpress.Utils.FlyoutPanel
+    Friend WithEvents grbTool As Libs.JS_GroupControl
+    Friend WithEvents btnInvE As Libs.JS_Button
+    Friend WithEvents btnDebtBal As Libs.JS_Button
+    Friend WithEvents btnPrice As Libs.JS_Button
+    Friend WithEvents btnItemBal As Libs.JS_Button
+    Friend WithEvents btnExcel As Libs.JS_Button
+    Friend WithEvents grbInherits As Libs.JS_GroupControl
+    Friend WithEvents txtPIID As Libs.JS_TextButton
+    Friend WithEvents LabelControl46 As Libs.JS_Label
+    Friend WithEvents btnPIID As Libs.JS_Button
+    Friend WithEvents txtPOID As Libs.JS_TextButton
+    Friend WithEvents txtISID As Libs.JS_TextButton
+    Friend WithEvents LabelControl43 As Libs.JS_Label
+    Friend WithEvents btnISID As Libs.JS_Button
+    Friend WithEvents LabelControl23 As Libs.JS_Label
+    Friend WithEvents btnPOID As Libs.JS_Button
+    Friend WithEvents pageItem As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents dgcItem As Libs.JS_GridControl
+    Friend WithEvents dgvItem As Libs.JS_GridView
+    Friend WithEvents JS_PanelControl1 As Libs.JS_PanelControl
+    Friend WithEvents btnCalc As Libs.JS_Button
+    Friend WithEvents txtUMID As Libs.JS_TextBox
+    Friend WithEvents JS_Label4 As Libs.JS_Label
+    Friend WithEvents nudFactor1 As Libs.JS_CalcEdit
+    Friend WithEvents JS_Label2 As Libs.JS_Label
+    Friend WithEvents txtUMID3 As Libs.JS_TextBox
+    Friend WithEvents JS_Label1 As Libs.JS_Label
+    Friend WithEvents txtUMID2 As Libs.JS_TextBox
+    Friend WithEvents LabelControl48 As Libs.JS_Label
+    Friend WithEvents txtUMID1 As Libs.JS_TextBox
+    Friend WithEvents LabelControl47 As Libs.JS_Label
+    Friend WithEvents txtItemID As Libs.JS_TextBox
+    Friend WithEvents JS_Label3 As Libs.JS_Label
+    Friend WithEvents flpBarcode As DevExpress.Utils.FlyoutPanel
+    Friend WithEvents BarScan1 As AP.AP_ucBarcode
+    Friend WithEvents pageGeneral As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents cmbiData As Libs.JS_Combo
+    Friend WithEvents txtiDataName As Libs.JS_TextBox
+End Class

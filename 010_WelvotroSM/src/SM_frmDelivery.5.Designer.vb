@@ -1,0 +1,52 @@
+Partial Class SM_frmDelivery
+	Inherits Welvotro.Libs.JS_Form
+
+	Friend WithEvents DockManager1 As DevExpress.XtraBars.Docking.DockManager
+	Friend WithEvents DockPanel1 As DevExpress.XtraBars.Docking.DockPanel
+	Friend WithEvents DockPanel1_Container As DevExpress.XtraBars.Docking.ControlContainer
+	Friend WithEvents grbList As Libs.JS_GroupControl
+	Friend WithEvents JS_FindBar1 As Libs.JS_FindBar
+	Friend WithEvents JS_ActionBar1 As Libs.JS_ActionBar
+	Friend WithEvents tabList As DevExpress.XtraTab.XtraTabControl
+	Friend WithEvents pageList As DevExpress.XtraTab.XtraTabPage
+	Friend WithEvents flpTools As DevExpress.Utils.FlyoutPanel
+	Friend WithEvents grbTool As Libs.JS_GroupControl
+	Friend WithEvents btnGet As Libs.JS_Button
+	Friend WithEvents btnInvE As Libs.JS_Button
+	Friend WithEvents btnBR As Libs.JS_Button
+	Friend WithEvents btnCom2 As Libs.JS_Button
+	Friend WithEvents btnDis As Libs.JS_Button
+	Friend WithEvents btnMulti As Libs.JS_Button
+	Friend WithEvents btnCR As Libs.JS_Button
+	Friend WithEvents btnCom1 As Libs.JS_Button
+	Friend WithEvents btnPrice As Libs.JS_Button
+	Friend WithEvents btnExcel As Libs.JS_Button
+	Friend WithEvents JS_PanelControl2 As Libs.JS_PanelControl
+	Friend WithEvents JS_GroupControl3 As Libs.JS_GroupControl
+	Friend WithEvents btnWO As Libs.JS_Button
+	Friend WithEvents btnItemBal As Libs.JS_Button
+	Friend WithEvents btnDebtBal As Libs.JS_Button
+	Friend WithEvents grbInherits As Libs.JS_GroupControl
+	Friend WithEvents txtSOID As Libs.JS_TextButton
+	Friend WithEvents txtISID As Libs.JS_TextButton
+	Friend WithEvents LabelControl43 As Libs.JS_Label
+	Friend WithEvents btnISID As Libs.JS_Button
+	Friend WithEvents LabelControl23 As Libs.JS_Label
+	Friend WithEvents btnSOID As Libs.JS_Button
+	Friend WithEvents pageItem As DevExpress.XtraTab.XtraTabPage
+	Friend WithEvents flpBarcode As DevExpress.Utils.FlyoutPanel
+	Friend WithEvents BarScan1 As AP.AP_ucBarcode
+	Friend WithEvents pageGeneral As DevExpress.XtraTab.XtraTabPage
+	Friend WithEvents LabelControl44 As Libs.JS_Label
+	Friend WithEvents cmbiData As Libs.JS_Combo
+	Friend WithEvents txtiDataName As Libs.JS_TextBox
+	Friend WithEvents lbliData As Libs.JS_Label
+	Friend WithEvents chkiHadSV As Libs.JS_CheckBox
+	Friend WithEvents chkIsNoneVat As Libs.JS_CheckBox
+	Friend WithEvents LabelControl40 As Libs.JS_Label
+	Friend WithEvents LabelControl39 As Libs.JS_Label
+	Friend WithEvents LabelControl38 As Libs.JS_Label
+	Friend WithEvents cmbVatAcctID As Libs.JS_Combo
+	Friend WithEvents LabelControl37 As Libs.JS_Label
+	Friend WithEvents cmbDebtAcctID As Libs.JS_Combo
+End Class

@@ -1,0 +1,56 @@
+Partial Class SM_frmInvoice
+    Inherits Welvotro.Libs.JS_Form
+
+    Friend WithEvents DockManager1 As DevExpress.XtraBars.Docking.DockManager
+    Friend WithEvents DockPanel1 As DevExpress.XtraBars.Docking.DockPanel
+    Friend WithEvents DockPanel1_Container As DevExpress.XtraBars.Docking.ControlContainer
+    Friend WithEvents grbList As Welvotro.Libs.JS_GroupControl
+    Friend WithEvents JS_FindBar1 As Welvotro.Libs.JS_FindBar
+    Friend WithEvents JS_ActionBar1 As Welvotro.Libs.JS_ActionBar
+    Friend WithEvents tabList As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents pageList As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents flpTools As DevExpress.Utils.FlyoutPanel
+    Friend WithEvents grbTool As Welvotro.Libs.JS_GroupControl
+    Friend WithEvents btnInvE As Welvotro.Libs.JS_Button
+    Friend WithEvents btnDebtBal As Welvotro.Libs.JS_Button
+    Friend WithEvents grbInherits As Welvotro.Libs.JS_GroupControl
+    Friend WithEvents txtSIID As Welvotro.Libs.JS_TextButton
+    Friend WithEvents LabelControl23 As Welvotro.Libs.JS_Label
+    Friend WithEvents btnSIID As Welvotro.Libs.JS_Button
+    Friend WithEvents pageItem As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents dgcItem As Welvotro.Libs.JS_GridControl
+    Friend WithEvents dgvItem As Welvotro.Libs.JS_GridView
+    Friend WithEvents dgcList As Welvotro.Libs.JS_GridControl
+    Friend WithEvents dgvList As Welvotro.Libs.JS_GridView
+    Friend WithEvents pageDoc As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents tabDetail As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents tabCommon As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents pageGeneral As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents cmbDebtAcctID As Welvotro.Libs.JS_Combo
+    Friend WithEvents LabelControl36 As Welvotro.Libs.JS_Label
+    Friend WithEvents cmbiData As Welvotro.Libs.JS_Combo
+    Friend WithEvents txtiDataName As Welvotro.Libs.JS_TextBox
+    Friend WithEvents lbliData As Welvotro.Libs.JS_Label
+    Friend WithEvents LabelControl40 As Welvotro.Libs.JS_Label
+    Friend WithEvents LabelControl38 As Welvotro.Libs.JS_Label
+    Friend WithEvents cmbVatAcctID As Welvotro.Libs.JS_Combo
+    Friend WithEvents LabelControl37 As Welvotro.Libs.JS_Label
+    Friend WithEvents cldDebtDate As Welvotro.Libs.JS_DateEdit
+    Friend WithEvents LabelControl12 As Welvotro.Libs.JS_Label
+    Friend WithEvents txtDebtObjName As Welvotro.Libs.JS_TextBox
+    Friend WithEvents LabelControl21 As Welvotro.Libs.JS_Label
+    Friend WithEvents btnRate As Welvotro.Libs.JS_Button
+    Friend WithEvents txtObjectName As Welvotro.Libs.JS_TextBox
+    Friend WithEvents nudOrglRate As Welvotro.Libs.JS_CalcEdit
+    Friend WithEvents cmbOrglID As Welvotro.Libs.JS_Combo
+    Friend WithEvents LabelControl6 As Welvotro.Libs.JS_Label
+    Friend WithEvents cmbPaymentID As Welvotro.Libs.JS_Combo
+    Friend WithEvents LabelControl10 As Welvotro.Libs.JS_Label
+    Friend WithEvents txtiAppName As Welvotro.Libs.JS_TextBox
+    Friend WithEvents btnAutoID As Welvotro.Libs.JS_Button
+    Friend WithEvents txtMRowID As Welvotro.Libs.JS_TextBox
+    Friend WithEvents cldDocumentDate As Welvotro.Libs.JS_DateEdit
+    Friend WithEvents LabelControl9 As Welvotro.Libs.JS_Label
+    Friend WithEvents txtiClosedName As Welvotro.Libs.JS_TextBox
+    Friend WithEvents cmbiClosed As Welvotro.Libs.JS_Combo
+End Class

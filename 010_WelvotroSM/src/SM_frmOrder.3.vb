@@ -1,0 +1,226 @@
+Imports DevExpress.Data.Filtering
+Imports DevExpress.Utils
+Imports DevExpress.XtraEditors
+Imports DevExpress.XtraEditors.Controls
+Imports DevExpress.XtraEditors.Repository
+Imports DevExpress.XtraGrid
+Imports DevExpress.XtraGrid.Columns
+Imports DevExpress.XtraGrid.Views.BandedGrid
+Imports DevExpress.XtraGrid.Views.Grid
+Imports DevExpress.XtraGrid.Views.Grid.ViewInfo
+Imports Welvotro.AP
+Imports Welvotro.CL
+Imports Welvotro.Libs
+Imports System.ComponentModel
+Imports System.Windows.Forms
+
+Partial Public Class SM_frmOrder
+    Inherits Libs.JS_Form
+
+    Private Property List As SM_clsOrder
+    Private Property CalcSM As SM_Calc
+    Private Property iColor As AP_iColor
+    Private Property Instant As IM_clsItemInstant
+    Private Property Frw As AP_clsFramework
+    Private Property Worker As BackgroundWorker
+
+    Private Sub Object_DataLoad()
+        ' In VB each variable declared with As New gets its own instance, so the five lookups do
+        ' not share a loader.
+        Dim cls1, cls2, cls3, cls4, cls5 As New CL_slkObjectList
+        ' The ReceiverID column editor must be a JS_SearchX, because srcObject is used below to
+        ' fill the lookup and to attach a handler.
+        Dim srcObject As JS_SearchX = TryCast(Me.dgvCom.Columns("ReceiverID").ColumnEdit, JS_SearchX)
+        cls1.Search = Me.slkObjectID
+        ' Field(Of Boolean) throws on a DBNull flag, so IsCustomer, IsEmployee and IsDepartment
+        ' must be filled in every JS_dtObject row.
+        cls1.DataSet(JS_dtObject.AsEnumerable.Where(Function(row) row.Field(Of Boolean)("IsCustomer")).Select(Function(row) row).JS_Linq2Table(JS_dtObject))
+        cls2.Search = Me.slkDebtObjID
+        cls2.DataSet(JS_dtObject.AsEnumerable.Where(Function(row) row.Field(Of Boolean)("IsCustomer")).Select(Function(row) row).JS_Linq2Table(JS_dtObject))
+        cls3.Search = Me.slkStaffID
+        cls3.DataSet(JS_dtObject.AsEnumerable.Where(Function(row) row.Field(Of Boolean)("IsEmployee")).Select(Function(row) row).JS_Linq2Table(JS_dtObject))
+        cls4.Search = Me.slkDeliverID
+        cls4.DataSet(JS_dtObject.AsEnumerable.Where(Function(row) row.Field(Of Boolean)("IsEmployee")).Select(Function(row) row).JS_Linq2Table(JS_dtObject))
+        ' The grid receiver may be any object except a department, unlike the header lookups,
+        ' which are limited to customers or employees.
+        cls5.SearchX = srcObject
+        cls5.DataSet(JS_dtObject.AsEnumerable.Where(Function(row) Not row.Field(Of Boolean)("IsDepartment")).Select(Function(row) row).JS_Linq2Table(JS_dtObject))
+
+        ' Each refresh calls this method again, which reloads all five lookups. Every call made
+        ' while IsShowed is False adds one more handler per control.
+        If Not IsShowed Then
+            AddHandler slkObjectID.AftRefresh, AddressOf Object_DataLoad
+            AddHandler slkDebtObjID.AftRefresh, AddressOf Object_DataLoad
+            AddHandler slkStaffID.AftRefresh, AddressOf Object_DataLoad
+            AddHandler slkDeliverID.AftRefresh, AddressOf Object_DataLoad
+            AddHandler srcObject.AftRefresh, AddressOf Object_DataLoad
+        End If
+    End Sub
+
+    Private Sub Item_DataLoad()
+        Dim src1 As JS_SearchX = TryCast(Me.dgbItem.Columns("ItemID").ColumnEdit, JS_SearchX)
+        Dim cls1 As New CL_slkItemList
+
+        cls1.SearchX = src1
+        ' Copy() gives the lookup its own table, so changes made through it do not touch
+        ' JS_dtItem.
+        cls1.DataSet(JS_dtItem.Copy())
+
+        If Not IsShowed Then
+            AddHandler src1.AftRefresh, AddressOf Item_DataLoad
+        End If
+    End Sub
+    Private Sub Color_DataLoad()
+        Dim src2 As JS_SearchX = TryCast(Me.dgbItem.Columns("ColorID").ColumnEdit, JS_SearchX)
+        Dim cls2 As New CL_slkItemColor
+
+        cls2.SearchX = src2
+        cls2.DataSet(JS_dtColor.Copy())
+
+        If Not IsShowed Then
+            AddHandler src2.AftRefresh, AddressOf Color_DataLoad
+        End If
+    End Sub
+    Private Sub Size_DataLoad()
+        Dim src3 As JS_SearchX = TryCast(Me.dgbItem.Columns("SizeID").ColumnEdit, JS_SearchX)
+        Dim cls3 As New CL_slkItemSize
+
+        cls3.SearchX = src3
+        cls3.DataSet(JS_dtSize.Copy())
+
+        If Not IsShowed Then
+            AddHandler src3.AftRefresh, AddressOf Size_DataLoad
+        End If
+    End Sub
+    Private Sub Abc_DataLoad()
+        Dim src4 As JS_SearchX = TryCast(Me.dgbItem.Columns("AbcID").ColumnEdit, JS_SearchX)
+        Dim cls4 As New CL_slkItemAbc
+
+        cls4.SearchX = src4
+        cls4.DataSet(JS_dtAbc.Copy())
+
+        If Not IsShowed Then
+            AddHandler src4.AftRefresh, AddressOf Abc_DataLoad
+        End If
+    End Sub
+
+    Private Sub GridList()
+        With Me.dgcList
+            .Dock = DockStyle.Fill
+        End With
+
+        Dim cls As New JS_GridLayout
+        With cls
+            .GridID = MyBase.MenuAllow.MenuID
+            .GridView = Me.dgvList
+            .Layout()
+        End With
+
+        ' This block runs after Layout(), so the visibility set here is applied last.
+        With Me.dgvList
+            .ViewCaption = "ĐƠN HÀNG"
+            .IsCustomSelection = True
+            If AP_Shared.DefaultSM.IsOnlyQty Then
+                .Columns("OrglAmt").Visible = False
+                .Columns("BaseAmt").Visible = False
+            End If
+        End With
+    End Sub
+    Private Sub FindBarLoad()
+        Dim find As New JS_Find
+        Select Case List.Trans.iLoad
+            ' iLoad 1 shows today's orders, 2 shows the current period, and any other value shows
+            ' open orders (iClosed = 0).
+            Case 1 : With find : .DataField = "OrderDate" : .DataFunc = "=" : .DataValue = JS_CurrentDate : End With
+            Case 2 : With find : .DataField = "PeriodID" : .DataFunc = "Like" : .DataValue = JS_PeriodID : End With
+            Case Else : With find : .DataField = "iClosed" : .DataFunc = "=" : .DataValue = 0 : End With
+        End Select
+        With JS_FindBar1
+            .DockPanel = DockPanel1
+            .IsLockNoneFind = True
+            ' The default filter is added before FindLoad and Find, so the first search uses it.
+            .FindDefaultAdd(find)
+            .FindLoad(MyBase.MenuAllow.MenuID)
+            .Find()
+        End With
+
+        DockPanel1.Visibility = DevExpress.XtraBars.Docking.DockVisibility.AutoHide
+    End Sub
+    Private Sub Thrilldown()
+        ' The jump applies only when iStatus is 1 or lower.
+        If MyBase.iStatus > 1 Then Exit Sub
+        If MyBase.MenuAllow.EntryID.Equals("") AndAlso MyBase.MenuAllow.ParaFR.iReport = 0 Then Exit Sub
+
+        With JS_FindBar1
+            Dim find As New JS_Find
+            ' When iReport is 0, this looks up a single order by EntryID. Otherwise the report
+            ' supplies the field and the operator, with iReport as the value.
+            If MyBase.MenuAllow.ParaFR.iReport = 0 Then
+                With find : .DataField = "OrderID" : .DataFunc = "Like" : .DataValue = MyBase.MenuAllow.EntryID : End With
+            Else
+                With find : .DataField = MyBase.MenuAllow.ParaFR.EntryID : .DataFunc = MyBase.MenuAllow.ParaFR.OptionText : .DataValue = MyBase.MenuAllow.ParaFR.iReport : End With
+            End If
+            ' Any default filter set earlier, such as the one from FindBarLoad, is dropped so that
+            ' only the requested filter applies.
+            .FindDefaultClear()
+            .FindDefaultAdd(find)
+            .DefaultFind()
+        End With
+
+        ' Clearing both values makes the next call exit at the guard above unless a new request is
+        ' set.
+        MyBase.MenuAllow.EntryID = ""
+        MyBase.MenuAllow.ParaFR.iReport = 0
+    End Sub
+    Private Sub ComboLoad()
+        With New AD_cmbBranchList
+            .MenuID = MyBase.MenuAllow.MenuID
+            .Combo = Me.cmbBranchID
+            .IsAllow = True
+            .iMRP = 1
+            ' Only unlocked branches, payment methods and ports are offered.
+            .Where = " WHERE (IsLocked=0)"
+            .DataLoad()
+        End With
+
+        With New CL_cmbPaymentList
+            .Combo = Me.cmbPaymentID
+            .Where = " WHERE (IsLocked=0)"
+            .DataLoad()
+        End With
+
+        With New CL_cmbForgList
+            .Combo = Me.cmbOrglID
+            .DataSet(JS_dtOrgl.Copy())
+        End With
+        With New CL_cmbPortList
+            .Combo = Me.cmbDevPortID
+            .Where = " WHERE (IsLocked=0)"
+            .DataLoad()
+        End With
+
+        With New AP_cmbSystemList
+            .Combo = Me.cmbiSOType
+            .FilterID = "iSOType"
+            .DataLoad()
+        End With
+
+        With New AP_cmbSystemList
+            .Combo = Me.cmbiApp
+            .FilterID = "iApp"
+            .DataLoad()
+        End With
+
+        With New AP_cmbSystemList
+            .Combo = Me.cmbiClosed
+            .FilterID = "iClosed"
+            .DataLoad()
+        End With
+
+        ' CalcSM and Frw must already be assigned before ComboLoad runs.
+        CalcSM.TransID = MyBase.MenuAllow.MenuID
+        Frw.TransID = MyBase.MenuAllow.MenuID
+        Frw.DataLoad()
+    End Sub
+
+End Class

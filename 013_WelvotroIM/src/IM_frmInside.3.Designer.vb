@@ -1,0 +1,50 @@
+Partial Class IM_frmInside
+    Inherits Welvotro.Libs.JS_Form
+
+    Friend WithEvents DockManager1 As DevExpress.XtraBars.Docking.DockManager
+    Friend WithEvents DockPanel1 As DevExpress.XtraBars.Docking.DockPanel
+    Friend WithEvents DockPanel1_Container As DevExpress.XtraBars.Docking.ControlContainer
+    Friend WithEvents grbList As Welvotro.Libs.JS_GroupControl
+    Friend WithEvents JS_FindBar1 As Welvotro.Libs.JS_FindBar
+    Friend WithEvents JS_ActionBar1 As Welvotro.Libs.JS_ActionBar
+    Friend WithEvents tabList As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents pageList As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents flpTools As DevExpress.Utils.FlyoutPanel
+    Friend WithEvents grbTool As Welvotro.Libs.JS_GroupControl
+    Friend WithEvents btnGet As Welvotro.Libs.JS_Button
+    Friend WithEvents btnBOM As Welvotro.Libs.JS_Button
+    Friend WithEvents btnIST As Welvotro.Libs.JS_Button
+    Friend WithEvents btnMulti As Welvotro.Libs.JS_Button
+    Friend WithEvents btnItemBal As Welvotro.Libs.JS_Button
+    Friend WithEvents btnExcel As Welvotro.Libs.JS_Button
+    Friend WithEvents grbInherits As Welvotro.Libs.JS_GroupControl
+    Friend WithEvents txtSOID As Welvotro.Libs.JS_TextButton
+    Friend WithEvents JS_Label3 As Welvotro.Libs.JS_Label
+    Friend WithEvents btnSOID As Welvotro.Libs.JS_Button
+    Friend WithEvents txtIRSID As Welvotro.Libs.JS_TextButton
+    Friend WithEvents lblIRSID As Welvotro.Libs.JS_Label
+    Friend WithEvents btnIRSID As Welvotro.Libs.JS_Button
+    Friend WithEvents pageDetail As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents dgcItem As Welvotro.Libs.JS_GridControl
+    Friend WithEvents dgvItem As Welvotro.Libs.JS_GridView
+    Friend WithEvents JS_PanelControl1 As Welvotro.Libs.JS_PanelControl
+    Friend WithEvents btnCalc As Welvotro.Libs.JS_Button
+    Friend WithEvents nudFactor1 As Welvotro.Libs.JS_CalcEdit
+    Friend WithEvents JS_Label2 As Welvotro.Libs.JS_Label
+    Friend WithEvents txtUMID3 As Welvotro.Libs.JS_TextBox
+    Friend WithEvents JS_Label1 As Welvotro.Libs.JS_Label
+    Friend WithEvents txtUMID2 As Welvotro.Libs.JS_TextBox
+    Friend WithEvents LabelControl48 As Welvotro.Libs.JS_Label
+    Friend WithEvents txtUMID1 As Welvotro.Libs.JS_TextBox
+    Friend WithEvents LabelControl47 As Welvotro.Libs.JS_Label
+    Friend WithEvents txtItemID As Welvotro.Libs.JS_TextBox
+    Friend WithEvents LabelControl45 As Welvotro.Libs.JS_Label
+    Friend WithEvents flpBarcode As DevExpress.Utils.FlyoutPanel
+    Friend WithEvents BarScan1 As Welvotro.AP.AP_ucBarcode
+    Friend WithEvents pageGeneral As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents txtObjectName As Welvotro.Libs.JS_TextBox
+    Friend WithEvents lblIEMode As Welvotro.Libs.JS_Label
+    Friend WithEvents txtSysID As Welvotro.Libs.JS_TextBox
+    Friend WithEvents btnAutoID As Welvotro.Libs.JS_Button
+    Friend WithEvents txtMRowID As Welvotro.Libs.JS_TextBox
+End Class

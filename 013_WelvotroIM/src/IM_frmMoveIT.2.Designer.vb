@@ -1,0 +1,56 @@
+Partial Class IM_frmMoveIT
+    Inherits Welvotro.Libs.JS_Form
+
+    Friend WithEvents DockManager1 As DevExpress.XtraBars.Docking.DockManager
+    Friend WithEvents DockPanel1 As DevExpress.XtraBars.Docking.DockPanel
+    Friend WithEvents DockPanel1_Container As DevExpress.XtraBars.Docking.ControlContainer
+    Friend WithEvents grbList As Welvotro.Libs.JS_GroupControl
+    Friend WithEvents JS_FindBar1 As Welvotro.Libs.JS_FindBar
+    Friend WithEvents JS_ActionBar1 As Welvotro.Libs.JS_ActionBar
+    Friend WithEvents tabList As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents pageList As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents dgcList As Welvotro.Libs.JS_GridControl
+    Friend WithEvents dgvList As Welvotro.Libs.JS_GridView
+    Friend WithEvents pageDoc As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents tabDetail As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents pageDetail As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents dgcItem As Welvotro.Libs.JS_GridControl
+    Friend WithEvents dgvItem As Welvotro.Libs.JS_GridView
+    Friend WithEvents JS_PanelControl1 As Welvotro.Libs.JS_PanelControl
+    Friend WithEvents btnCalc As Welvotro.Libs.JS_Button
+    Friend WithEvents nudFactor1 As Welvotro.Libs.JS_CalcEdit
+    Friend WithEvents JS_Label3 As Welvotro.Libs.JS_Label
+    Friend WithEvents txtUMID3 As Welvotro.Libs.JS_TextBox
+    Friend WithEvents JS_Label4 As Welvotro.Libs.JS_Label
+    Friend WithEvents txtUMID2 As Welvotro.Libs.JS_TextBox
+    Friend WithEvents LabelControl48 As Welvotro.Libs.JS_Label
+    Friend WithEvents txtUMID1 As Welvotro.Libs.JS_TextBox
+    Friend WithEvents LabelControl47 As Welvotro.Libs.JS_Label
+    Friend WithEvents txtItemID As Welvotro.Libs.JS_TextBox
+    Friend WithEvents LabelControl45 As Welvotro.Libs.JS_Label
+    Friend WithEvents flpBarcode As DevExpress.Utils.FlyoutPanel
+    Friend WithEvents BarScan1 As Welvotro.AP.AP_ucBarcode
+    Friend WithEvents pageGeneral As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents LabelControl19 As Welvotro.Libs.JS_Label
+    Friend WithEvents cmbiOffset As Welvotro.Libs.JS_Combo
+    Friend WithEvents txtiOffsetText As Welvotro.Libs.JS_TextBox
+    Friend WithEvents LabelControl3 As Welvotro.Libs.JS_Label
+    Friend WithEvents LabelControl5 As Welvotro.Libs.JS_Label
+    Friend WithEvents txtSysID As Welvotro.Libs.JS_TextBox
+    Friend WithEvents btnAutoID As Welvotro.Libs.JS_Button
+    Friend WithEvents txtMRowID As Welvotro.Libs.JS_TextBox
+    Friend WithEvents cldDocumentDate As Welvotro.Libs.JS_DateEdit
+    Friend WithEvents LabelControl9 As Welvotro.Libs.JS_Label
+    Friend WithEvents txtiClosedName As Welvotro.Libs.JS_TextBox
+    Friend WithEvents cmbiData As Welvotro.Libs.JS_Combo
+    Friend WithEvents cmbiClosed As Welvotro.Libs.JS_Combo
+    Friend WithEvents txtiDataName As Welvotro.Libs.JS_TextBox
+    Friend WithEvents LabelControl8 As Welvotro.Libs.JS_Label
+    Friend WithEvents LabelControl7 As Welvotro.Libs.JS_Label
+    Friend WithEvents cmbiApp As Welvotro.Libs.JS_Combo
+    Friend WithEvents lbliData As Welvotro.Libs.JS_Label
+    Friend WithEvents cmbBranchID As Welvotro.Libs.JS_Combo
+    Friend WithEvents LabelControl4 As Welvotro.Libs.JS_Label
+    Friend WithEvents LabelControl2 As Welvotro.Libs.JS_Label
+    Friend WithEvents LabelControl1 As Welvotro.Libs.JS_Label
+End Class

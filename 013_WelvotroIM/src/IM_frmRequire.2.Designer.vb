@@ -1,0 +1,52 @@
+Partial Class IM_frmRequire
+    Inherits Welvotro.Libs.JS_Form
+
+    Friend WithEvents DockManager1 As DevExpress.XtraBars.Docking.DockManager
+    Friend WithEvents DockPanel1 As DevExpress.XtraBars.Docking.DockPanel
+    Friend WithEvents DockPanel1_Container As DevExpress.XtraBars.Docking.ControlContainer
+    Friend WithEvents grbList As Welvotro.Libs.JS_GroupControl
+    Friend WithEvents JS_FindBar1 As Welvotro.Libs.JS_FindBar
+    Friend WithEvents JS_ActionBar1 As Welvotro.Libs.JS_ActionBar
+    Friend WithEvents tabList As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents pageList As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents flpTools As DevExpress.Utils.FlyoutPanel
+    Friend WithEvents grbTool As Welvotro.Libs.JS_GroupControl
+    Friend WithEvents btnSum As Welvotro.Libs.JS_Button
+    Friend WithEvents btnMulti As Welvotro.Libs.JS_Button
+    Friend WithEvents btnItemBal As Welvotro.Libs.JS_Button
+    Friend WithEvents btnExcel As Welvotro.Libs.JS_Button
+    Friend WithEvents grbInherits As Welvotro.Libs.JS_GroupControl
+    Friend WithEvents LabelControl13 As Welvotro.Libs.JS_Label
+    Friend WithEvents txtEOID As Welvotro.Libs.JS_TextButton
+    Friend WithEvents btnEOID As Welvotro.Libs.JS_Button
+    Friend WithEvents txtMOID As Welvotro.Libs.JS_TextButton
+    Friend WithEvents txtPOID As Welvotro.Libs.JS_TextButton
+    Friend WithEvents txtSOID As Welvotro.Libs.JS_TextButton
+    Friend WithEvents LabelControl10 As Welvotro.Libs.JS_Label
+    Friend WithEvents btnMOID As Welvotro.Libs.JS_Button
+    Friend WithEvents LabelControl6 As Welvotro.Libs.JS_Label
+    Friend WithEvents btnPOID As Welvotro.Libs.JS_Button
+    Friend WithEvents LabelControl3 As Welvotro.Libs.JS_Label
+    Friend WithEvents btnSOID As Welvotro.Libs.JS_Button
+    Friend WithEvents pageItem As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents flpBarcode As DevExpress.Utils.FlyoutPanel
+    Friend WithEvents BarScan1 As Welvotro.AP.AP_ucBarcode
+    Friend WithEvents pageGeneral As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents prgRS As DevExpress.XtraEditors.ProgressBarControl
+    Friend WithEvents txtObjectName As Welvotro.Libs.JS_TextBox
+    Friend WithEvents LabelControl18 As Welvotro.Libs.JS_Label
+    Friend WithEvents cmbTransRQ As Welvotro.Libs.JS_Combo
+    Friend WithEvents txtiAppName As Welvotro.Libs.JS_TextBox
+    Friend WithEvents LabelControl5 As Welvotro.Libs.JS_Label
+    Friend WithEvents btnAutoID As Welvotro.Libs.JS_Button
+    Friend WithEvents txtMRowID As Welvotro.Libs.JS_TextBox
+    Friend WithEvents cldDocumentDate As Welvotro.Libs.JS_DateEdit
+    Friend WithEvents LabelControl9 As Welvotro.Libs.JS_Label
+    Friend WithEvents txtiClosedName As Welvotro.Libs.JS_TextBox
+    Friend WithEvents cmbiClosed As Welvotro.Libs.JS_Combo
+    Friend WithEvents LabelControl8 As Welvotro.Libs.JS_Label
+    Friend WithEvents LabelControl7 As Welvotro.Libs.JS_Label
+    Friend WithEvents cmbiApp As Welvotro.Libs.JS_Combo
+    Friend WithEvents cmbBranchID As Welvotro.Libs.JS_Combo
+    Friend WithEvents LabelControl4 As Welvotro.Libs.JS_Label
+End Class

@@ -1,0 +1,218 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class IM_frmRequireCMO
+    Inherits Welvotro.Libs.JS_Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(IM_frmRequireCMO))
+        Me.JS_PrintBar1 = New Welvotro.Libs.JS_PrintBar
+        Me.XtraTabControl1 = New DevExpress.XtraTab.XtraTabControl
+        Me.page1 = New DevExpress.XtraTab.XtraTabPage
+        Me.dgcList = New Welvotro.Libs.JS_GridControl
+        Me.dgvList = New Welvotro.Libs.JS_GridView
+        Me.JS_FindBar1 = New Welvotro.Libs.JS_FindBar
+        Me.page2 = New DevExpress.XtraTab.XtraTabPage
+        Me.dgcProduct = New Welvotro.Libs.JS_GridControl
+        Me.dgbProduct = New Welvotro.Libs.JS_GridBand
+        Me.page3 = New DevExpress.XtraTab.XtraTabPage
+        Me.dgcItem = New Welvotro.Libs.JS_GridControl
+        Me.dgbMaterial = New Welvotro.Libs.JS_GridBand
+        CType(Me.XtraTabControl1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.XtraTabControl1.SuspendLayout()
+        Me.page1.SuspendLayout()
+        CType(Me.dgcList, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.dgvList, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.page2.SuspendLayout()
+        CType(Me.dgcProduct, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.dgbProduct, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.page3.SuspendLayout()
+        CType(Me.dgcItem, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.dgbMaterial, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'JS_PrintBar1
+        '
+        Me.JS_PrintBar1.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.JS_PrintBar1.Appearance.Options.UseFont = True
+        Me.JS_PrintBar1.CloseEnable = True
+        Me.JS_PrintBar1.CloseImage = CType(resources.GetObject("JS_PrintBar1.CloseImage"), System.Drawing.Image)
+        Me.JS_PrintBar1.CloseText1 = "Đóng"
+        Me.JS_PrintBar1.CloseVisible = True
+        Me.JS_PrintBar1.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.JS_PrintBar1.GridEnable = True
+        Me.JS_PrintBar1.GridImage = My.Resources.Resources.next_16x16
+        Me.JS_PrintBar1.GridText1 = "Tiếp theo"
+        Me.JS_PrintBar1.GridVisible = True
+        Me.JS_PrintBar1.Location = New System.Drawing.Point(3, 520)
+        Me.JS_PrintBar1.Msg = ""
+        Me.JS_PrintBar1.Name = "JS_PrintBar1"
+        Me.JS_PrintBar1.PivotEnable = True
+        Me.JS_PrintBar1.PivotImage = My.Resources.Resources.apply_16x16
+        Me.JS_PrintBar1.PivotText1 = "Chọn"
+        Me.JS_PrintBar1.PivotVisible = True
+        Me.JS_PrintBar1.PrintEnable = True
+        Me.JS_PrintBar1.PrintImage = My.Resources.Resources.prev_16x16
+        Me.JS_PrintBar1.PrintText1 = "Quay lại"
+        Me.JS_PrintBar1.PrintVisible = True
+        Me.JS_PrintBar1.Size = New System.Drawing.Size(978, 38)
+        Me.JS_PrintBar1.TabIndex = 0
+        '
+        'XtraTabControl1
+        '
+        Me.XtraTabControl1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.XtraTabControl1.Location = New System.Drawing.Point(3, 3)
+        Me.XtraTabControl1.Name = "XtraTabControl1"
+        Me.XtraTabControl1.SelectedTabPage = Me.page1
+        Me.XtraTabControl1.Size = New System.Drawing.Size(978, 517)
+        Me.XtraTabControl1.TabIndex = 1
+        Me.XtraTabControl1.TabPages.AddRange(New DevExpress.XtraTab.XtraTabPage() {Me.page1, Me.page2, Me.page3})
+        '
+        'page1
+        '
+        Me.page1.Controls.Add(Me.dgcList)
+        Me.page1.Controls.Add(Me.JS_FindBar1)
+        Me.page1.Name = "page1"
+        Me.page1.Size = New System.Drawing.Size(972, 488)
+        Me.page1.Text = "Lệnh SX/GC"
+        '
+        'dgcList
+        '
+        Me.dgcList.Location = New System.Drawing.Point(57, 77)
+        Me.dgcList.MainView = Me.dgvList
+        Me.dgcList.Name = "dgcList"
+        Me.dgcList.Size = New System.Drawing.Size(400, 200)
+        Me.dgcList.TabIndex = 1
+        Me.dgcList.ViewCollection.AddRange(New DevExpress.XtraGrid.Views.Base.BaseView() {Me.dgvList})
+        '
+        'dgvList
+        '
+        Me.dgvList.GridControl = Me.dgcList
+        Me.dgvList.GridID = ""
+        Me.dgvList.IsCopyRight = False
+        Me.dgvList.IsEnterFocus = False
+        Me.dgvList.IsRowHeader = True
+        Me.dgvList.MenuID = ""
+        Me.dgvList.MouseMoving = False
+        Me.dgvList.Name = "dgvList"
+        Me.dgvList.SetFocusCol = 0
+        '
+        'JS_FindBar1
+        '
+        Me.JS_FindBar1.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.JS_FindBar1.Appearance.Options.UseFont = True
+        Me.JS_FindBar1.Dock = System.Windows.Forms.DockStyle.Right
+        Me.JS_FindBar1.IsCustomImp = False
+        Me.JS_FindBar1.Location = New System.Drawing.Point(707, 0)
+        Me.JS_FindBar1.Name = "JS_FindBar1"
+        Me.JS_FindBar1.SelectedVisible = False
+        Me.JS_FindBar1.Size = New System.Drawing.Size(265, 488)
+        Me.JS_FindBar1.TabIndex = 0
+        '
+        'page2
+        '
+        Me.page2.Controls.Add(Me.dgcProduct)
+        Me.page2.Name = "page2"
+        Me.page2.Size = New System.Drawing.Size(972, 488)
+        Me.page2.Text = "Sản phẩm"
+        '
+        'dgcProduct
+        '
+        Me.dgcProduct.Location = New System.Drawing.Point(142, 70)
+        Me.dgcProduct.MainView = Me.dgbProduct
+        Me.dgcProduct.Name = "dgcProduct"
+        Me.dgcProduct.Size = New System.Drawing.Size(400, 200)
+        Me.dgcProduct.TabIndex = 3
+        Me.dgcProduct.ViewCollection.AddRange(New DevExpress.XtraGrid.Views.Base.BaseView() {Me.dgbProduct})
+        '
+        'dgbProduct
+        '
+        Me.dgbProduct.GridControl = Me.dgcProduct
+        Me.dgbProduct.GridID = ""
+        Me.dgbProduct.IsEnterFocus = False
+        Me.dgbProduct.MenuID = ""
+        Me.dgbProduct.MouseMoving = False
+        Me.dgbProduct.Name = "dgbProduct"
+        Me.dgbProduct.SetFocusCol = 0
+        '
+        'page3
+        '
+        Me.page3.Controls.Add(Me.dgcItem)
+        Me.page3.Name = "page3"
+        Me.page3.Size = New System.Drawing.Size(972, 488)
+        Me.page3.Text = "Nguyên liệu"
+        '
+        'dgcItem
+        '
+        Me.dgcItem.Location = New System.Drawing.Point(286, 144)
+        Me.dgcItem.MainView = Me.dgbMaterial
+        Me.dgcItem.Name = "dgcItem"
+        Me.dgcItem.Size = New System.Drawing.Size(400, 200)
+        Me.dgcItem.TabIndex = 2
+        Me.dgcItem.ViewCollection.AddRange(New DevExpress.XtraGrid.Views.Base.BaseView() {Me.dgbMaterial})
+        '
+        'dgbMaterial
+        '
+        Me.dgbMaterial.GridControl = Me.dgcItem
+        Me.dgbMaterial.GridID = ""
+        Me.dgbMaterial.IsEnterFocus = False
+        Me.dgbMaterial.MenuID = ""
+        Me.dgbMaterial.MouseMoving = False
+        Me.dgbMaterial.Name = "dgbMaterial"
+        Me.dgbMaterial.SetFocusCol = 0
+        '
+        'IM_frmRequireCMO
+        '
+        Me.Appearance.Options.UseFont = True
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(7.0!, 14.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(984, 561)
+        Me.Controls.Add(Me.XtraTabControl1)
+        Me.Controls.Add(Me.JS_PrintBar1)
+        Me.Name = "IM_frmRequireCMO"
+        Me.Text = "Tính lượng nguyên liệu cần xuất"
+        CType(Me.XtraTabControl1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.XtraTabControl1.ResumeLayout(False)
+        Me.page1.ResumeLayout(False)
+        CType(Me.dgcList, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.dgvList, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.page2.ResumeLayout(False)
+        CType(Me.dgcProduct, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.dgbProduct, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.page3.ResumeLayout(False)
+        CType(Me.dgcItem, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.dgbMaterial, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents JS_PrintBar1 As Welvotro.Libs.JS_PrintBar
+    Friend WithEvents XtraTabControl1 As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents page1 As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents page3 As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents dgcList As Welvotro.Libs.JS_GridControl
+    Friend WithEvents dgvList As Welvotro.Libs.JS_GridView
+    Friend WithEvents JS_FindBar1 As Welvotro.Libs.JS_FindBar
+    Friend WithEvents dgcItem As Welvotro.Libs.JS_GridControl
+    Friend WithEvents dgbMaterial As Welvotro.Libs.JS_GridBand
+    Friend WithEvents page2 As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents dgcProduct As Welvotro.Libs.JS_GridControl
+    Friend WithEvents dgbProduct As Welvotro.Libs.JS_GridBand
+
+End Class

@@ -1,0 +1,659 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class IM_frmSafetyStock
+    Inherits Welvotro.Libs.JS_Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Dim ButtonImageOptions1 As DevExpress.XtraEditors.ButtonsPanelControl.ButtonImageOptions = New DevExpress.XtraEditors.ButtonsPanelControl.ButtonImageOptions()
+        Dim ButtonImageOptions2 As DevExpress.XtraEditors.ButtonsPanelControl.ButtonImageOptions = New DevExpress.XtraEditors.ButtonsPanelControl.ButtonImageOptions()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(IM_frmSafetyStock))
+        Dim EditorButtonImageOptions1 As DevExpress.XtraEditors.Controls.EditorButtonImageOptions = New DevExpress.XtraEditors.Controls.EditorButtonImageOptions()
+        Dim SerializableAppearanceObject1 As DevExpress.Utils.SerializableAppearanceObject = New DevExpress.Utils.SerializableAppearanceObject()
+        Me.DockManager1 = New DevExpress.XtraBars.Docking.DockManager(Me.components)
+        Me.DockPanel1 = New DevExpress.XtraBars.Docking.DockPanel()
+        Me.DockPanel1_Container = New DevExpress.XtraBars.Docking.ControlContainer()
+        Me.JS_FindBar1 = New Welvotro.Libs.JS_FindBar()
+        Me.grbList = New Welvotro.Libs.JS_GroupControl()
+        Me.tabList = New DevExpress.XtraTab.XtraTabControl()
+        Me.pageList = New DevExpress.XtraTab.XtraTabPage()
+        Me.dgcList = New Welvotro.Libs.JS_GridControl()
+        Me.dgvList = New Welvotro.Libs.JS_GridView()
+        Me.flpTools = New DevExpress.Utils.FlyoutPanel()
+        Me.grbTool = New Welvotro.Libs.JS_GroupControl()
+        Me.btnMulti = New Welvotro.Libs.JS_Button()
+        Me.btnItemBal = New Welvotro.Libs.JS_Button()
+        Me.btnExcel = New Welvotro.Libs.JS_Button()
+        Me.pageItem = New DevExpress.XtraTab.XtraTabPage()
+        Me.dgcItem = New Welvotro.Libs.JS_GridControl()
+        Me.dgvItem = New Welvotro.Libs.JS_GridView()
+        Me.pageDoc = New DevExpress.XtraTab.XtraTabPage()
+        Me.tabDetail = New DevExpress.XtraTab.XtraTabControl()
+        Me.pageGrp = New DevExpress.XtraTab.XtraTabPage()
+        Me.dgcGrp = New Welvotro.Libs.JS_GridControl()
+        Me.dgvGrp = New Welvotro.Libs.JS_GridView()
+        Me.tabCommon = New DevExpress.XtraTab.XtraTabControl()
+        Me.pageGeneral = New DevExpress.XtraTab.XtraTabPage()
+        Me.cldDate2 = New Welvotro.Libs.JS_DateEdit()
+        Me.JS_Label1 = New Welvotro.Libs.JS_Label()
+        Me.cldDate1 = New Welvotro.Libs.JS_DateEdit()
+        Me.cmbStoreID = New Welvotro.Libs.JS_Combo()
+        Me.txtMRowID = New Welvotro.Libs.JS_TextBox()
+        Me.cmbBranchID = New Welvotro.Libs.JS_Combo()
+        Me.LabelControl4 = New Welvotro.Libs.JS_Label()
+        Me.LabelControl2 = New Welvotro.Libs.JS_Label()
+        Me.LabelControl1 = New Welvotro.Libs.JS_Label()
+        Me.lblIEMode = New Welvotro.Libs.JS_Label()
+        Me.JS_ActionBar1 = New Welvotro.Libs.JS_ActionBar()
+        Me.txtMemo2 = New Welvotro.Libs.JS_MemoText()
+        Me.txtMemo1 = New Welvotro.Libs.JS_MemoText()
+        CType(Me.DockManager1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.DockPanel1.SuspendLayout()
+        Me.DockPanel1_Container.SuspendLayout()
+        CType(Me.grbList, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.grbList.SuspendLayout()
+        CType(Me.tabList, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.tabList.SuspendLayout()
+        Me.pageList.SuspendLayout()
+        CType(Me.dgcList, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.dgvList, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.flpTools, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.flpTools.SuspendLayout()
+        CType(Me.grbTool, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.grbTool.SuspendLayout()
+        Me.pageItem.SuspendLayout()
+        CType(Me.dgcItem, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.dgvItem, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.pageDoc.SuspendLayout()
+        CType(Me.tabDetail, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.tabDetail.SuspendLayout()
+        Me.pageGrp.SuspendLayout()
+        CType(Me.dgcGrp, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.dgvGrp, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.tabCommon, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.tabCommon.SuspendLayout()
+        Me.pageGeneral.SuspendLayout()
+        CType(Me.cldDate2.Properties.CalendarTimeProperties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.cldDate2.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.cldDate1.Properties.CalendarTimeProperties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.cldDate1.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.cmbStoreID.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.txtMRowID.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.cmbBranchID.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.txtMemo2.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.txtMemo1.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'DockManager1
+        '
+        Me.DockManager1.DockingOptions.ShowCloseButton = False
+        Me.DockManager1.DockingOptions.ShowMaximizeButton = False
+        Me.DockManager1.Form = Me
+        Me.DockManager1.RootPanels.AddRange(New DevExpress.XtraBars.Docking.DockPanel() {Me.DockPanel1})
+        Me.DockManager1.TopZIndexControls.AddRange(New String() {"DevExpress.XtraBars.BarDockControl", "DevExpress.XtraBars.StandaloneBarDockControl", "System.Windows.Forms.StatusBar", "System.Windows.Forms.MenuStrip", "System.Windows.Forms.StatusStrip", "DevExpress.XtraBars.Ribbon.RibbonStatusBar", "DevExpress.XtraBars.Ribbon.RibbonControl", "DevExpress.XtraBars.Navigation.OfficeNavigationBar", "DevExpress.XtraBars.Navigation.TileNavPane", "DevExpress.XtraBars.TabFormControl"})
+        '
+        'DockPanel1
+        '
+        Me.DockPanel1.Controls.Add(Me.DockPanel1_Container)
+        Me.DockPanel1.Dock = DevExpress.XtraBars.Docking.DockingStyle.Right
+        Me.DockPanel1.ID = New System.Guid("0d30177e-116c-40f5-88ce-65f6e64017c0")
+        Me.DockPanel1.Location = New System.Drawing.Point(1070, 0)
+        Me.DockPanel1.Name = "DockPanel1"
+        Me.DockPanel1.Options.AllowDockAsTabbedDocument = False
+        Me.DockPanel1.Options.AllowDockFill = False
+        Me.DockPanel1.Options.FloatOnDblClick = False
+        Me.DockPanel1.Options.ShowCloseButton = False
+        Me.DockPanel1.Options.ShowMaximizeButton = False
+        Me.DockPanel1.OriginalSize = New System.Drawing.Size(280, 200)
+        Me.DockPanel1.Size = New System.Drawing.Size(280, 729)
+        Me.DockPanel1.Text = "Công cụ Tìm kiếm"
+        '
+        'DockPanel1_Container
+        '
+        Me.DockPanel1_Container.AutoScroll = True
+        Me.DockPanel1_Container.Controls.Add(Me.JS_FindBar1)
+        Me.DockPanel1_Container.Location = New System.Drawing.Point(5, 23)
+        Me.DockPanel1_Container.Name = "DockPanel1_Container"
+        Me.DockPanel1_Container.Size = New System.Drawing.Size(271, 702)
+        Me.DockPanel1_Container.TabIndex = 0
+        '
+        'JS_FindBar1
+        '
+        Me.JS_FindBar1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.JS_FindBar1.IsCustomImp = False
+        Me.JS_FindBar1.IsExcelUpdate = False
+        Me.JS_FindBar1.Location = New System.Drawing.Point(0, 0)
+        Me.JS_FindBar1.Name = "JS_FindBar1"
+        Me.JS_FindBar1.SelectedVisible = False
+        Me.JS_FindBar1.Size = New System.Drawing.Size(271, 702)
+        Me.JS_FindBar1.TabIndex = 0
+        '
+        'grbList
+        '
+        Me.grbList.AppearanceCaption.Font = New System.Drawing.Font("Tahoma", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.grbList.AppearanceCaption.Options.UseFont = True
+        Me.grbList.CaptionImageOptions.Image = My.Resources.right_16x16
+        Me.grbList.Controls.Add(Me.tabList)
+        Me.grbList.Controls.Add(Me.JS_ActionBar1)
+        ButtonImageOptions1.Image = My.Resources.Left_16x16
+        ButtonImageOptions2.Image = My.Resources.up2_16x16
+        Me.grbList.CustomHeaderButtons.AddRange(New DevExpress.XtraEditors.ButtonPanel.IBaseButton() {New DevExpress.XtraEditors.ButtonsPanelControl.GroupBoxButton("Tình trạng", False, ButtonImageOptions1, DevExpress.XtraBars.Docking2010.ButtonStyle.PushButton, "Tình trạng chứng từ", -1, True, Nothing, True, False, True, CType("Status", Object), -1), New DevExpress.XtraEditors.ButtonsPanelControl.GroupBoxButton("Tasks and Logs", False, ButtonImageOptions2, DevExpress.XtraBars.Docking2010.ButtonStyle.PushButton, "Tasks and Logs", -1, True, Nothing, True, False, True, CType("Task", Object), -1)})
+        Me.grbList.CustomHeaderButtonsLocation = DevExpress.Utils.GroupElementLocation.AfterText
+        Me.grbList.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.grbList.IsCanEdit = False
+        Me.grbList.Location = New System.Drawing.Point(0, 0)
+        Me.grbList.Name = "grbList"
+        Me.grbList.Size = New System.Drawing.Size(1070, 729)
+        Me.grbList.TabIndex = 0
+        Me.grbList.Text = "HẠN MỨC TỒN KHO"
+        Me.grbList.Value = CType(0, Byte)
+        '
+        'tabList
+        '
+        Me.tabList.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
+        Me.tabList.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.tabList.Location = New System.Drawing.Point(2, 30)
+        Me.tabList.Margin = New System.Windows.Forms.Padding(0)
+        Me.tabList.Name = "tabList"
+        Me.tabList.SelectedTabPage = Me.pageList
+        Me.tabList.Size = New System.Drawing.Size(1066, 659)
+        Me.tabList.TabIndex = 0
+        Me.tabList.TabPages.AddRange(New DevExpress.XtraTab.XtraTabPage() {Me.pageList, Me.pageDoc})
+        '
+        'pageList
+        '
+        Me.pageList.Controls.Add(Me.dgcList)
+        Me.pageList.Controls.Add(Me.flpTools)
+        Me.pageList.Name = "pageList"
+        Me.pageList.Padding = New System.Windows.Forms.Padding(1)
+        Me.pageList.Size = New System.Drawing.Size(1060, 630)
+        Me.pageList.Text = "Danh sách"
+        '
+        'dgcList
+        '
+        Me.dgcList.Location = New System.Drawing.Point(350, 46)
+        Me.dgcList.MainView = Me.dgvList
+        Me.dgcList.Margin = New System.Windows.Forms.Padding(0)
+        Me.dgcList.Name = "dgcList"
+        Me.dgcList.Size = New System.Drawing.Size(360, 218)
+        Me.dgcList.TabIndex = 0
+        Me.dgcList.ViewCollection.AddRange(New DevExpress.XtraGrid.Views.Base.BaseView() {Me.dgvList})
+        '
+        'dgvList
+        '
+        Me.dgvList.GridControl = Me.dgcList
+        Me.dgvList.Name = "dgvList"
+        '
+        'flpTools
+        '
+        Me.flpTools.Controls.Add(Me.grbTool)
+        Me.flpTools.Location = New System.Drawing.Point(132, 45)
+        Me.flpTools.Name = "flpTools"
+        Me.flpTools.Options.AnchorType = DevExpress.Utils.Win.PopupToolWindowAnchor.Manual
+        Me.flpTools.Options.AnimationType = DevExpress.Utils.Win.PopupToolWindowAnimation.Slide
+        Me.flpTools.Options.CloseOnHidingOwner = False
+        Me.flpTools.OptionsBeakPanel.CloseOnOuterClick = False
+        Me.flpTools.OwnerControl = Me.pageItem
+        Me.flpTools.Size = New System.Drawing.Size(200, 219)
+        Me.flpTools.TabIndex = 1
+        '
+        'grbTool
+        '
+        Me.grbTool.Controls.Add(Me.btnMulti)
+        Me.grbTool.Controls.Add(Me.btnItemBal)
+        Me.grbTool.Controls.Add(Me.btnExcel)
+        Me.grbTool.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.grbTool.IsCanEdit = False
+        Me.grbTool.Location = New System.Drawing.Point(0, 0)
+        Me.grbTool.Name = "grbTool"
+        Me.grbTool.Size = New System.Drawing.Size(200, 219)
+        Me.grbTool.TabIndex = 0
+        Me.grbTool.Text = "Tiện ích"
+        Me.grbTool.Value = CType(0, Byte)
+        '
+        'btnMulti
+        '
+        Me.btnMulti.DropDownArrowStyle = DevExpress.XtraEditors.DropDownArrowStyle.Show
+        Me.btnMulti.ImageOptions.Image = CType(resources.GetObject("btnMulti.ImageOptions.Image"), System.Drawing.Image)
+        Me.btnMulti.IsCanEdit = False
+        Me.btnMulti.Location = New System.Drawing.Point(14, 54)
+        Me.btnMulti.MenuStrip = Nothing
+        Me.btnMulti.Name = "btnMulti"
+        Me.btnMulti.Size = New System.Drawing.Size(173, 23)
+        Me.btnMulti.TabIndex = 2
+        Me.btnMulti.Text = "Chọn nhanh mặt hàng"
+        '
+        'btnItemBal
+        '
+        Me.btnItemBal.DropDownArrowStyle = DevExpress.XtraEditors.DropDownArrowStyle.Show
+        Me.btnItemBal.ImageOptions.Image = CType(resources.GetObject("btnItemBal.ImageOptions.Image"), System.Drawing.Image)
+        Me.btnItemBal.IsCanEdit = False
+        Me.btnItemBal.Location = New System.Drawing.Point(14, 191)
+        Me.btnItemBal.MenuStrip = Nothing
+        Me.btnItemBal.Name = "btnItemBal"
+        Me.btnItemBal.Size = New System.Drawing.Size(173, 23)
+        Me.btnItemBal.TabIndex = 1
+        Me.btnItemBal.Text = "Kiểm tra số dư tồn kho"
+        '
+        'btnExcel
+        '
+        Me.btnExcel.DropDownArrowStyle = DevExpress.XtraEditors.DropDownArrowStyle.Show
+        Me.btnExcel.ImageOptions.Image = My.Resources.Excel
+        Me.btnExcel.IsCanEdit = False
+        Me.btnExcel.Location = New System.Drawing.Point(14, 25)
+        Me.btnExcel.MenuStrip = Nothing
+        Me.btnExcel.Name = "btnExcel"
+        Me.btnExcel.Size = New System.Drawing.Size(173, 23)
+        Me.btnExcel.TabIndex = 0
+        Me.btnExcel.Text = "Nhận dữ liệu từ Excel"
+        '
+        'pageItem
+        '
+        Me.pageItem.Controls.Add(Me.dgcItem)
+        Me.pageItem.Margin = New System.Windows.Forms.Padding(0)
+        Me.pageItem.Name = "pageItem"
+        Me.pageItem.Padding = New System.Windows.Forms.Padding(1)
+        Me.pageItem.Size = New System.Drawing.Size(1052, 472)
+        Me.pageItem.Text = "Mặt hàng"
+        '
+        'dgcItem
+        '
+        Me.dgcItem.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.dgcItem.Location = New System.Drawing.Point(1, 1)
+        Me.dgcItem.MainView = Me.dgvItem
+        Me.dgcItem.Name = "dgcItem"
+        Me.dgcItem.Size = New System.Drawing.Size(1050, 470)
+        Me.dgcItem.TabIndex = 0
+        Me.dgcItem.ViewCollection.AddRange(New DevExpress.XtraGrid.Views.Base.BaseView() {Me.dgvItem})
+        '
+        'dgvItem
+        '
+        Me.dgvItem.GridControl = Me.dgcItem
+        Me.dgvItem.Name = "dgvItem"
+        '
+        'pageDoc
+        '
+        Me.pageDoc.Controls.Add(Me.tabDetail)
+        Me.pageDoc.Controls.Add(Me.tabCommon)
+        Me.pageDoc.ImeMode = System.Windows.Forms.ImeMode.NoControl
+        Me.pageDoc.Name = "pageDoc"
+        Me.pageDoc.Padding = New System.Windows.Forms.Padding(1)
+        Me.pageDoc.Size = New System.Drawing.Size(1060, 630)
+        Me.pageDoc.Text = "Chứng từ"
+        '
+        'tabDetail
+        '
+        Me.tabDetail.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
+        EditorButtonImageOptions1.Image = CType(resources.GetObject("EditorButtonImageOptions1.Image"), System.Drawing.Image)
+        EditorButtonImageOptions1.Location = DevExpress.XtraEditors.ImageLocation.MiddleCenter
+        Me.tabDetail.CustomHeaderButtons.AddRange(New DevExpress.XtraTab.Buttons.CustomHeaderButton() {New DevExpress.XtraTab.Buttons.CustomHeaderButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Glyph, "Tiện ích", -1, True, True, EditorButtonImageOptions1, SerializableAppearanceObject1, "", "Tool", Nothing)})
+        Me.tabDetail.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.tabDetail.Location = New System.Drawing.Point(1, 128)
+        Me.tabDetail.Margin = New System.Windows.Forms.Padding(0)
+        Me.tabDetail.Name = "tabDetail"
+        Me.tabDetail.SelectedTabPage = Me.pageItem
+        Me.tabDetail.Size = New System.Drawing.Size(1058, 501)
+        Me.tabDetail.TabIndex = 1
+        Me.tabDetail.TabPages.AddRange(New DevExpress.XtraTab.XtraTabPage() {Me.pageItem, Me.pageGrp})
+        '
+        'pageGrp
+        '
+        Me.pageGrp.Controls.Add(Me.dgcGrp)
+        Me.pageGrp.Name = "pageGrp"
+        Me.pageGrp.Size = New System.Drawing.Size(1062, 310)
+        Me.pageGrp.Text = "Nhóm hàng"
+        '
+        'dgcGrp
+        '
+        Me.dgcGrp.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.dgcGrp.Location = New System.Drawing.Point(0, 0)
+        Me.dgcGrp.MainView = Me.dgvGrp
+        Me.dgcGrp.Name = "dgcGrp"
+        Me.dgcGrp.Size = New System.Drawing.Size(1062, 310)
+        Me.dgcGrp.TabIndex = 1
+        Me.dgcGrp.ViewCollection.AddRange(New DevExpress.XtraGrid.Views.Base.BaseView() {Me.dgvGrp})
+        '
+        'dgvGrp
+        '
+        Me.dgvGrp.GridControl = Me.dgcGrp
+        Me.dgvGrp.Name = "dgvGrp"
+        '
+        'tabCommon
+        '
+        Me.tabCommon.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
+        Me.tabCommon.Dock = System.Windows.Forms.DockStyle.Top
+        Me.tabCommon.Location = New System.Drawing.Point(1, 1)
+        Me.tabCommon.Margin = New System.Windows.Forms.Padding(0)
+        Me.tabCommon.MultiLine = DevExpress.Utils.DefaultBoolean.[False]
+        Me.tabCommon.Name = "tabCommon"
+        Me.tabCommon.RightToLeftLayout = DevExpress.Utils.DefaultBoolean.[False]
+        Me.tabCommon.SelectedTabPage = Me.pageGeneral
+        Me.tabCommon.Size = New System.Drawing.Size(1058, 127)
+        Me.tabCommon.TabIndex = 1
+        Me.tabCommon.TabPages.AddRange(New DevExpress.XtraTab.XtraTabPage() {Me.pageGeneral})
+        '
+        'pageGeneral
+        '
+        Me.pageGeneral.AutoScroll = True
+        Me.pageGeneral.Controls.Add(Me.txtMemo2)
+        Me.pageGeneral.Controls.Add(Me.txtMemo1)
+        Me.pageGeneral.Controls.Add(Me.cldDate2)
+        Me.pageGeneral.Controls.Add(Me.JS_Label1)
+        Me.pageGeneral.Controls.Add(Me.cldDate1)
+        Me.pageGeneral.Controls.Add(Me.cmbStoreID)
+        Me.pageGeneral.Controls.Add(Me.txtMRowID)
+        Me.pageGeneral.Controls.Add(Me.cmbBranchID)
+        Me.pageGeneral.Controls.Add(Me.LabelControl4)
+        Me.pageGeneral.Controls.Add(Me.LabelControl2)
+        Me.pageGeneral.Controls.Add(Me.LabelControl1)
+        Me.pageGeneral.Controls.Add(Me.lblIEMode)
+        Me.pageGeneral.Margin = New System.Windows.Forms.Padding(0)
+        Me.pageGeneral.Name = "pageGeneral"
+        Me.pageGeneral.Padding = New System.Windows.Forms.Padding(1)
+        Me.pageGeneral.Size = New System.Drawing.Size(1052, 98)
+        Me.pageGeneral.Text = "Thông tin chung"
+        '
+        'cldDate2
+        '
+        Me.cldDate2.EditValue = Nothing
+        Me.cldDate2.EnterMoveNextControl = True
+        Me.cldDate2.IsCanEdit = True
+        Me.cldDate2.Location = New System.Drawing.Point(533, 12)
+        Me.cldDate2.Name = "cldDate2"
+        Me.cldDate2.Properties.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cldDate2.Properties.Appearance.Options.UseFont = True
+        Me.cldDate2.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
+        Me.cldDate2.Properties.CalendarTimeProperties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
+        Me.cldDate2.Properties.Mask.MaskType = DevExpress.XtraEditors.Mask.MaskType.DateTimeAdvancingCaret
+        Me.cldDate2.Properties.ShowOk = DevExpress.Utils.DefaultBoolean.[True]
+        Me.cldDate2.Size = New System.Drawing.Size(90, 20)
+        Me.cldDate2.TabIndex = 7
+        '
+        'JS_Label1
+        '
+        Me.JS_Label1.Location = New System.Drawing.Point(471, 15)
+        Me.JS_Label1.Name = "JS_Label1"
+        Me.JS_Label1.Size = New System.Drawing.Size(56, 14)
+        Me.JS_Label1.TabIndex = 6
+        Me.JS_Label1.Text = "Đến ngày:"
+        '
+        'cldDate1
+        '
+        Me.cldDate1.EditValue = Nothing
+        Me.cldDate1.EnterMoveNextControl = True
+        Me.cldDate1.IsCanEdit = True
+        Me.cldDate1.Location = New System.Drawing.Point(375, 12)
+        Me.cldDate1.Name = "cldDate1"
+        Me.cldDate1.Properties.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cldDate1.Properties.Appearance.Options.UseFont = True
+        Me.cldDate1.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
+        Me.cldDate1.Properties.CalendarTimeProperties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
+        Me.cldDate1.Properties.Mask.MaskType = DevExpress.XtraEditors.Mask.MaskType.DateTimeAdvancingCaret
+        Me.cldDate1.Properties.ShowOk = DevExpress.Utils.DefaultBoolean.[True]
+        Me.cldDate1.Size = New System.Drawing.Size(90, 20)
+        Me.cldDate1.TabIndex = 5
+        '
+        'cmbStoreID
+        '
+        Me.cmbStoreID.ComboID = Nothing
+        Me.cmbStoreID.DataSource = Nothing
+        Me.cmbStoreID.EditValue = ""
+        Me.cmbStoreID.EnterMoveNextControl = True
+        Me.cmbStoreID.IsCanEdit = True
+        Me.cmbStoreID.IsMenuHide = False
+        Me.cmbStoreID.Location = New System.Drawing.Point(80, 12)
+        Me.cmbStoreID.MenuID = ""
+        Me.cmbStoreID.Name = "cmbStoreID"
+        Me.cmbStoreID.Properties.AllowDropDownWhenReadOnly = DevExpress.Utils.DefaultBoolean.[True]
+        Me.cmbStoreID.Properties.AllowNullInput = DevExpress.Utils.DefaultBoolean.[True]
+        Me.cmbStoreID.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
+        Me.cmbStoreID.Properties.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
+        Me.cmbStoreID.Properties.MaxLength = 20
+        Me.cmbStoreID.Properties.NullText = ""
+        Me.cmbStoreID.Size = New System.Drawing.Size(90, 20)
+        Me.cmbStoreID.TabIndex = 1
+        '
+        'txtMRowID
+        '
+        Me.txtMRowID.EditValue = ""
+        Me.txtMRowID.Enabled = False
+        Me.txtMRowID.EnterMoveNextControl = True
+        Me.txtMRowID.IsASCII = False
+        Me.txtMRowID.IsCanEdit = False
+        Me.txtMRowID.Location = New System.Drawing.Point(14, 58)
+        Me.txtMRowID.Name = "txtMRowID"
+        Me.txtMRowID.Properties.MaxLength = 20
+        Me.txtMRowID.Properties.ReadOnly = True
+        Me.txtMRowID.Size = New System.Drawing.Size(30, 20)
+        Me.txtMRowID.TabIndex = 11
+        Me.txtMRowID.TabStop = False
+        '
+        'cmbBranchID
+        '
+        Me.cmbBranchID.ComboID = Nothing
+        Me.cmbBranchID.DataSource = Nothing
+        Me.cmbBranchID.EditValue = ""
+        Me.cmbBranchID.EnterMoveNextControl = True
+        Me.cmbBranchID.IsCanEdit = True
+        Me.cmbBranchID.IsMenuHide = False
+        Me.cmbBranchID.Location = New System.Drawing.Point(223, 12)
+        Me.cmbBranchID.MenuID = ""
+        Me.cmbBranchID.Name = "cmbBranchID"
+        Me.cmbBranchID.Properties.AllowDropDownWhenReadOnly = DevExpress.Utils.DefaultBoolean.[True]
+        Me.cmbBranchID.Properties.AllowNullInput = DevExpress.Utils.DefaultBoolean.[True]
+        Me.cmbBranchID.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
+        Me.cmbBranchID.Properties.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
+        Me.cmbBranchID.Properties.MaxLength = 5
+        Me.cmbBranchID.Properties.NullText = ""
+        Me.cmbBranchID.Size = New System.Drawing.Size(90, 20)
+        Me.cmbBranchID.TabIndex = 3
+        '
+        'LabelControl4
+        '
+        Me.LabelControl4.Location = New System.Drawing.Point(179, 15)
+        Me.LabelControl4.Name = "LabelControl4"
+        Me.LabelControl4.Size = New System.Drawing.Size(38, 14)
+        Me.LabelControl4.TabIndex = 2
+        Me.LabelControl4.Text = "Đơn vị:"
+        '
+        'LabelControl2
+        '
+        Me.LabelControl2.Location = New System.Drawing.Point(14, 39)
+        Me.LabelControl2.Name = "LabelControl2"
+        Me.LabelControl2.Size = New System.Drawing.Size(49, 14)
+        Me.LabelControl2.TabIndex = 8
+        Me.LabelControl2.Text = "Diễn giải:"
+        '
+        'LabelControl1
+        '
+        Me.LabelControl1.Location = New System.Drawing.Point(319, 15)
+        Me.LabelControl1.Name = "LabelControl1"
+        Me.LabelControl1.Size = New System.Drawing.Size(50, 14)
+        Me.LabelControl1.TabIndex = 4
+        Me.LabelControl1.Text = "Từ ngày:"
+        '
+        'lblIEMode
+        '
+        Me.lblIEMode.Location = New System.Drawing.Point(14, 15)
+        Me.lblIEMode.Name = "lblIEMode"
+        Me.lblIEMode.Size = New System.Drawing.Size(56, 14)
+        Me.lblIEMode.TabIndex = 0
+        Me.lblIEMode.Text = "Kho hàng:"
+        '
+        'JS_ActionBar1
+        '
+        Me.JS_ActionBar1.AddEnable = True
+        Me.JS_ActionBar1.AddImage = CType(resources.GetObject("JS_ActionBar1.AddImage"), System.Drawing.Image)
+        Me.JS_ActionBar1.AddText = "Thêm"
+        Me.JS_ActionBar1.AddVisible = True
+        Me.JS_ActionBar1.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.JS_ActionBar1.Appearance.Options.UseFont = True
+        Me.JS_ActionBar1.CloseEnable = True
+        Me.JS_ActionBar1.CloseImage = CType(resources.GetObject("JS_ActionBar1.CloseImage"), System.Drawing.Image)
+        Me.JS_ActionBar1.CloseText = "Đóng"
+        Me.JS_ActionBar1.CloseVisible = True
+        Me.JS_ActionBar1.DelEnable = True
+        Me.JS_ActionBar1.DelImage = CType(resources.GetObject("JS_ActionBar1.DelImage"), System.Drawing.Image)
+        Me.JS_ActionBar1.DelText = "Xóa"
+        Me.JS_ActionBar1.DelVisible = True
+        Me.JS_ActionBar1.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.JS_ActionBar1.EditEnable = True
+        Me.JS_ActionBar1.EditImage = CType(resources.GetObject("JS_ActionBar1.EditImage"), System.Drawing.Image)
+        Me.JS_ActionBar1.EditText = "Sửa"
+        Me.JS_ActionBar1.EditVisible = True
+        Me.JS_ActionBar1.IsShowAlert = True
+        Me.JS_ActionBar1.Location = New System.Drawing.Point(2, 689)
+        Me.JS_ActionBar1.Margin = New System.Windows.Forms.Padding(0)
+        Me.JS_ActionBar1.Name = "JS_ActionBar1"
+        Me.JS_ActionBar1.NaviEnable = True
+        Me.JS_ActionBar1.NaviVisible = True
+        Me.JS_ActionBar1.PrintEnable = True
+        Me.JS_ActionBar1.PrintImage = CType(resources.GetObject("JS_ActionBar1.PrintImage"), System.Drawing.Image)
+        Me.JS_ActionBar1.PrintText = "Xem/In"
+        Me.JS_ActionBar1.PrintVisible = True
+        Me.JS_ActionBar1.SaveEnable = True
+        Me.JS_ActionBar1.SaveImage = CType(resources.GetObject("JS_ActionBar1.SaveImage"), System.Drawing.Image)
+        Me.JS_ActionBar1.SaveText = "Lưu"
+        Me.JS_ActionBar1.SaveVisible = True
+        Me.JS_ActionBar1.Size = New System.Drawing.Size(1066, 38)
+        Me.JS_ActionBar1.TabIndex = 1
+        Me.JS_ActionBar1.UndoEnable = True
+        Me.JS_ActionBar1.UndoImage = CType(resources.GetObject("JS_ActionBar1.UndoImage"), System.Drawing.Image)
+        Me.JS_ActionBar1.UndoText = "Khôi phục"
+        Me.JS_ActionBar1.UndoVisible = True
+        '
+        'txtMemo2
+        '
+        Me.txtMemo2.EditValue = ""
+        Me.txtMemo2.EnterMoveNextControl = True
+        Me.txtMemo2.IsCanEdit = True
+        Me.txtMemo2.Location = New System.Drawing.Point(375, 35)
+        Me.txtMemo2.Name = "txtMemo2"
+        Me.txtMemo2.Properties.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtMemo2.Properties.Appearance.Options.UseFont = True
+        Me.txtMemo2.Properties.MaxLength = 250
+        Me.txtMemo2.Size = New System.Drawing.Size(248, 50)
+        Me.txtMemo2.TabIndex = 10
+        Me.txtMemo2.ToolTip = "Nhấn giữ Ctrl+Enter để xuống dòng."
+        '
+        'txtMemo1
+        '
+        Me.txtMemo1.EditValue = ""
+        Me.txtMemo1.EnterMoveNextControl = True
+        Me.txtMemo1.IsCanEdit = True
+        Me.txtMemo1.Location = New System.Drawing.Point(80, 35)
+        Me.txtMemo1.Name = "txtMemo1"
+        Me.txtMemo1.Properties.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtMemo1.Properties.Appearance.Options.UseFont = True
+        Me.txtMemo1.Properties.MaxLength = 250
+        Me.txtMemo1.Size = New System.Drawing.Size(289, 50)
+        Me.txtMemo1.TabIndex = 9
+        Me.txtMemo1.ToolTip = "Nhấn giữ Ctrl+Enter để xuống dòng."
+        '
+        'IM_frmSafetyStock
+        '
+        Me.Appearance.Options.UseFont = True
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(7.0!, 14.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(1350, 729)
+        Me.Controls.Add(Me.grbList)
+        Me.Controls.Add(Me.DockPanel1)
+        Me.Name = "IM_frmSafetyStock"
+        Me.Padding = New System.Windows.Forms.Padding(0)
+        Me.Text = "Hạn mức tồn kho"
+        CType(Me.DockManager1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.DockPanel1.ResumeLayout(False)
+        Me.DockPanel1_Container.ResumeLayout(False)
+        CType(Me.grbList, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.grbList.ResumeLayout(False)
+        CType(Me.tabList, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.tabList.ResumeLayout(False)
+        Me.pageList.ResumeLayout(False)
+        CType(Me.dgcList, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.dgvList, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.flpTools, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.flpTools.ResumeLayout(False)
+        CType(Me.grbTool, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.grbTool.ResumeLayout(False)
+        Me.pageItem.ResumeLayout(False)
+        CType(Me.dgcItem, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.dgvItem, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.pageDoc.ResumeLayout(False)
+        CType(Me.tabDetail, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.tabDetail.ResumeLayout(False)
+        Me.pageGrp.ResumeLayout(False)
+        CType(Me.dgcGrp, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.dgvGrp, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.tabCommon, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.tabCommon.ResumeLayout(False)
+        Me.pageGeneral.ResumeLayout(False)
+        Me.pageGeneral.PerformLayout()
+        CType(Me.cldDate2.Properties.CalendarTimeProperties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.cldDate2.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.cldDate1.Properties.CalendarTimeProperties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.cldDate1.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.cmbStoreID.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.txtMRowID.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.cmbBranchID.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.txtMemo2.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.txtMemo1.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+
+    End Sub
+
+    Friend WithEvents DockManager1 As DevExpress.XtraBars.Docking.DockManager
+    Friend WithEvents DockPanel1 As DevExpress.XtraBars.Docking.DockPanel
+    Friend WithEvents DockPanel1_Container As DevExpress.XtraBars.Docking.ControlContainer
+    Friend WithEvents grbList As Welvotro.Libs.JS_GroupControl
+    Friend WithEvents JS_FindBar1 As Welvotro.Libs.JS_FindBar
+    Friend WithEvents JS_ActionBar1 As Welvotro.Libs.JS_ActionBar
+    Friend WithEvents tabList As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents pageList As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents dgcList As Welvotro.Libs.JS_GridControl
+    Friend WithEvents dgvList As Welvotro.Libs.JS_GridView
+    Friend WithEvents flpTools As DevExpress.Utils.FlyoutPanel
+    Friend WithEvents grbTool As Welvotro.Libs.JS_GroupControl
+    Friend WithEvents btnMulti As Welvotro.Libs.JS_Button
+    Friend WithEvents btnItemBal As Welvotro.Libs.JS_Button
+    Friend WithEvents btnExcel As Welvotro.Libs.JS_Button
+    Friend WithEvents pageItem As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents dgcItem As Welvotro.Libs.JS_GridControl
+    Friend WithEvents dgvItem As Welvotro.Libs.JS_GridView
+    Friend WithEvents pageDoc As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents tabDetail As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents pageGrp As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents dgcGrp As Welvotro.Libs.JS_GridControl
+    Friend WithEvents dgvGrp As Welvotro.Libs.JS_GridView
+    Friend WithEvents tabCommon As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents pageGeneral As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents cldDate2 As Welvotro.Libs.JS_DateEdit
+    Friend WithEvents JS_Label1 As Welvotro.Libs.JS_Label
+    Friend WithEvents cldDate1 As Welvotro.Libs.JS_DateEdit
+    Friend WithEvents cmbStoreID As Welvotro.Libs.JS_Combo
+    Friend WithEvents txtMRowID As Welvotro.Libs.JS_TextBox
+    Friend WithEvents cmbBranchID As Welvotro.Libs.JS_Combo
+    Friend WithEvents LabelControl4 As Welvotro.Libs.JS_Label
+    Friend WithEvents LabelControl2 As Welvotro.Libs.JS_Label
+    Friend WithEvents LabelControl1 As Welvotro.Libs.JS_Label
+    Friend WithEvents lblIEMode As Welvotro.Libs.JS_Label
+    Friend WithEvents txtMemo2 As Welvotro.Libs.JS_MemoText
+    Friend WithEvents txtMemo1 As Welvotro.Libs.JS_MemoText
+End Class

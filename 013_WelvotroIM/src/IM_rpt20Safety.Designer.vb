@@ -1,0 +1,486 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class IM_rpt20Safety
+    Inherits Libs.JS_Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(IM_rpt20Safety))
+        Me.DockManager1 = New DevExpress.XtraBars.Docking.DockManager(Me.components)
+        Me.DockPanel1 = New DevExpress.XtraBars.Docking.DockPanel()
+        Me.DockPanel1_Container = New DevExpress.XtraBars.Docking.ControlContainer()
+        Me.JS_PrintBar1 = New Welvotro.Libs.JS_PrintBar()
+        Me.AP_iData1 = New Welvotro.AP.AP_ucData()
+        Me.AP_ItemListed1 = New Welvotro.AP.AP_ucPrintListed()
+        Me.AP_ItemGrpListed1 = New Welvotro.AP.AP_ucPrintListed()
+        Me.AP_StoreListed1 = New Welvotro.AP.AP_ucPrintListed()
+        Me.AP_Branch1 = New Welvotro.AP.AP_ucBranch()
+        Me.grbVirtual = New Welvotro.Libs.JS_GroupControl()
+        Me.chkIsSO2 = New Welvotro.Libs.JS_CheckBox()
+        Me.chkIsSO1 = New Welvotro.Libs.JS_CheckBox()
+        Me.chkIsME = New Welvotro.Libs.JS_CheckBox()
+        Me.chkIsMF = New Welvotro.Libs.JS_CheckBox()
+        Me.chkIsPO = New Welvotro.Libs.JS_CheckBox()
+        Me.JS_PanelControl2 = New Welvotro.Libs.JS_PanelControl()
+        Me.optItem = New Welvotro.AP.AP_Option2()
+        Me.optValue = New Welvotro.AP.AP_Option2()
+        Me.optLimit = New Welvotro.AP.AP_Option3()
+        Me.AP_PeriodDate1 = New Welvotro.AP.AP_ucPeriodDate()
+        Me.JS_PanelControl1 = New Welvotro.Libs.JS_PanelControl()
+        Me.tabGrid = New DevExpress.XtraTab.XtraTabControl()
+        Me.pageGrid = New DevExpress.XtraTab.XtraTabPage()
+        Me.dgcGrid = New Welvotro.Libs.JS_GridControl()
+        Me.dgbGrid = New Welvotro.Libs.JS_GridBand()
+        CType(Me.DockManager1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.DockPanel1.SuspendLayout()
+        Me.DockPanel1_Container.SuspendLayout()
+        CType(Me.grbVirtual, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.grbVirtual.SuspendLayout()
+        CType(Me.chkIsSO2.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.chkIsSO1.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.chkIsME.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.chkIsMF.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.chkIsPO.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.JS_PanelControl2, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.JS_PanelControl2.SuspendLayout()
+        CType(Me.JS_PanelControl1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.JS_PanelControl1.SuspendLayout()
+        CType(Me.tabGrid, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.tabGrid.SuspendLayout()
+        Me.pageGrid.SuspendLayout()
+        CType(Me.dgcGrid, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.dgbGrid, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'DockManager1
+        '
+        Me.DockManager1.DockingOptions.ShowCloseButton = False
+        Me.DockManager1.DockingOptions.ShowMaximizeButton = False
+        Me.DockManager1.Form = Me
+        Me.DockManager1.RootPanels.AddRange(New DevExpress.XtraBars.Docking.DockPanel() {Me.DockPanel1})
+        Me.DockManager1.TopZIndexControls.AddRange(New String() {"DevExpress.XtraBars.BarDockControl", "DevExpress.XtraBars.StandaloneBarDockControl", "System.Windows.Forms.StatusBar", "System.Windows.Forms.MenuStrip", "System.Windows.Forms.StatusStrip", "DevExpress.XtraBars.Ribbon.RibbonStatusBar", "DevExpress.XtraBars.Ribbon.RibbonControl", "DevExpress.XtraBars.Navigation.OfficeNavigationBar", "DevExpress.XtraBars.Navigation.TileNavPane", "DevExpress.XtraBars.TabFormControl"})
+        '
+        'DockPanel1
+        '
+        Me.DockPanel1.Controls.Add(Me.DockPanel1_Container)
+        Me.DockPanel1.Dock = DevExpress.XtraBars.Docking.DockingStyle.Left
+        Me.DockPanel1.ID = New System.Guid("0d30177e-116c-40f5-88ce-65f6e64017c0")
+        Me.DockPanel1.Location = New System.Drawing.Point(3, 3)
+        Me.DockPanel1.Name = "DockPanel1"
+        Me.DockPanel1.Options.AllowDockAsTabbedDocument = False
+        Me.DockPanel1.Options.AllowDockFill = False
+        Me.DockPanel1.Options.ShowCloseButton = False
+        Me.DockPanel1.OriginalSize = New System.Drawing.Size(370, 200)
+        Me.DockPanel1.SavedSizeFactor = 0R
+        Me.DockPanel1.Size = New System.Drawing.Size(370, 743)
+        Me.DockPanel1.Text = "Tùy chọn in"
+        '
+        'DockPanel1_Container
+        '
+        Me.DockPanel1_Container.AutoScroll = True
+        Me.DockPanel1_Container.Controls.Add(Me.JS_PrintBar1)
+        Me.DockPanel1_Container.Controls.Add(Me.AP_iData1)
+        Me.DockPanel1_Container.Controls.Add(Me.AP_ItemListed1)
+        Me.DockPanel1_Container.Controls.Add(Me.AP_ItemGrpListed1)
+        Me.DockPanel1_Container.Controls.Add(Me.AP_StoreListed1)
+        Me.DockPanel1_Container.Controls.Add(Me.AP_Branch1)
+        Me.DockPanel1_Container.Controls.Add(Me.grbVirtual)
+        Me.DockPanel1_Container.Controls.Add(Me.JS_PanelControl2)
+        Me.DockPanel1_Container.Controls.Add(Me.optLimit)
+        Me.DockPanel1_Container.Controls.Add(Me.AP_PeriodDate1)
+        Me.DockPanel1_Container.Location = New System.Drawing.Point(4, 23)
+        Me.DockPanel1_Container.Name = "DockPanel1_Container"
+        Me.DockPanel1_Container.Size = New System.Drawing.Size(361, 716)
+        Me.DockPanel1_Container.TabIndex = 0
+        '
+        'JS_PrintBar1
+        '
+        Me.JS_PrintBar1.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.JS_PrintBar1.Appearance.Options.UseFont = True
+        Me.JS_PrintBar1.CloseEnable = True
+        Me.JS_PrintBar1.CloseImage = CType(resources.GetObject("JS_PrintBar1.CloseImage"), System.Drawing.Image)
+        Me.JS_PrintBar1.CloseText1 = "Đóng"
+        Me.JS_PrintBar1.CloseVisible = True
+        Me.JS_PrintBar1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.JS_PrintBar1.GridEnable = True
+        Me.JS_PrintBar1.GridImage = CType(resources.GetObject("JS_PrintBar1.GridImage"), System.Drawing.Image)
+        Me.JS_PrintBar1.GridText1 = "Xem lưới"
+        Me.JS_PrintBar1.GridVisible = True
+        Me.JS_PrintBar1.Location = New System.Drawing.Point(0, 550)
+        Me.JS_PrintBar1.Msg = ""
+        Me.JS_PrintBar1.Name = "JS_PrintBar1"
+        Me.JS_PrintBar1.PivotEnable = True
+        Me.JS_PrintBar1.PivotImage = CType(resources.GetObject("JS_PrintBar1.PivotImage"), System.Drawing.Image)
+        Me.JS_PrintBar1.PivotText1 = "Pivot"
+        Me.JS_PrintBar1.PivotVisible = True
+        Me.JS_PrintBar1.PrintEnable = True
+        Me.JS_PrintBar1.PrintImage = CType(resources.GetObject("JS_PrintBar1.PrintImage"), System.Drawing.Image)
+        Me.JS_PrintBar1.PrintText1 = "Xem In"
+        Me.JS_PrintBar1.PrintVisible = True
+        Me.JS_PrintBar1.Size = New System.Drawing.Size(361, 38)
+        Me.JS_PrintBar1.TabIndex = 9
+        '
+        'AP_iData1
+        '
+        Me.AP_iData1.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.AP_iData1.Appearance.Options.UseFont = True
+        Me.AP_iData1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.AP_iData1.Location = New System.Drawing.Point(0, 496)
+        Me.AP_iData1.Name = "AP_iData1"
+        Me.AP_iData1.Size = New System.Drawing.Size(361, 54)
+        Me.AP_iData1.TabIndex = 8
+        Me.AP_iData1.TextOpt1 = "Quản trị"
+        Me.AP_iData1.TextOpt2 = "Tài chính"
+        Me.AP_iData1.TextTitle = "Lớp dữ liệu"
+        Me.AP_iData1.Value = CType(1, Byte)
+        '
+        'AP_ItemListed1
+        '
+        Me.AP_ItemListed1.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.AP_ItemListed1.Appearance.Options.UseFont = True
+        Me.AP_ItemListed1.ButtonChecked = False
+        Me.AP_ItemListed1.ButtonVisible = False
+        Me.AP_ItemListed1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.AP_ItemListed1.IsAllowEdit = DevExpress.XtraEditors.Controls.TextEditStyles.Standard
+        Me.AP_ItemListed1.IsAllowListed = True
+        Me.AP_ItemListed1.Location = New System.Drawing.Point(0, 440)
+        Me.AP_ItemListed1.Name = "AP_ItemListed1"
+        Me.AP_ItemListed1.Size = New System.Drawing.Size(361, 56)
+        Me.AP_ItemListed1.TabIndex = 7
+        Me.AP_ItemListed1.TextTitle = "Mặt hàng"
+        '
+        'AP_ItemGrpListed1
+        '
+        Me.AP_ItemGrpListed1.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.AP_ItemGrpListed1.Appearance.Options.UseFont = True
+        Me.AP_ItemGrpListed1.ButtonChecked = False
+        Me.AP_ItemGrpListed1.ButtonVisible = False
+        Me.AP_ItemGrpListed1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.AP_ItemGrpListed1.IsAllowEdit = DevExpress.XtraEditors.Controls.TextEditStyles.Standard
+        Me.AP_ItemGrpListed1.IsAllowListed = True
+        Me.AP_ItemGrpListed1.Location = New System.Drawing.Point(0, 384)
+        Me.AP_ItemGrpListed1.Name = "AP_ItemGrpListed1"
+        Me.AP_ItemGrpListed1.Size = New System.Drawing.Size(361, 56)
+        Me.AP_ItemGrpListed1.TabIndex = 6
+        Me.AP_ItemGrpListed1.TextTitle = "Nhóm hàng"
+        '
+        'AP_StoreListed1
+        '
+        Me.AP_StoreListed1.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.AP_StoreListed1.Appearance.Options.UseFont = True
+        Me.AP_StoreListed1.ButtonChecked = False
+        Me.AP_StoreListed1.ButtonVisible = False
+        Me.AP_StoreListed1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.AP_StoreListed1.IsAllowEdit = DevExpress.XtraEditors.Controls.TextEditStyles.Standard
+        Me.AP_StoreListed1.IsAllowListed = True
+        Me.AP_StoreListed1.Location = New System.Drawing.Point(0, 328)
+        Me.AP_StoreListed1.Name = "AP_StoreListed1"
+        Me.AP_StoreListed1.Size = New System.Drawing.Size(361, 56)
+        Me.AP_StoreListed1.TabIndex = 5
+        Me.AP_StoreListed1.TextTitle = "Kho hàng"
+        '
+        'AP_Branch1
+        '
+        Me.AP_Branch1.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.AP_Branch1.Appearance.Options.UseFont = True
+        Me.AP_Branch1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.AP_Branch1.IsBranch = False
+        Me.AP_Branch1.IsBranchEnable = False
+        Me.AP_Branch1.Location = New System.Drawing.Point(0, 248)
+        Me.AP_Branch1.Name = "AP_Branch1"
+        Me.AP_Branch1.Size = New System.Drawing.Size(361, 80)
+        Me.AP_Branch1.TabIndex = 4
+        Me.AP_Branch1.TextCheck = ""
+        Me.AP_Branch1.TextTitle = "Đơn vị"
+        '
+        'grbVirtual
+        '
+        Me.grbVirtual.Controls.Add(Me.chkIsSO2)
+        Me.grbVirtual.Controls.Add(Me.chkIsSO1)
+        Me.grbVirtual.Controls.Add(Me.chkIsME)
+        Me.grbVirtual.Controls.Add(Me.chkIsMF)
+        Me.grbVirtual.Controls.Add(Me.chkIsPO)
+        Me.grbVirtual.Dock = System.Windows.Forms.DockStyle.Top
+        Me.grbVirtual.IsCanEdit = False
+        Me.grbVirtual.Location = New System.Drawing.Point(0, 170)
+        Me.grbVirtual.Name = "grbVirtual"
+        Me.grbVirtual.Size = New System.Drawing.Size(361, 78)
+        Me.grbVirtual.TabIndex = 3
+        Me.grbVirtual.Text = "Tồn kho thực tế +/-"
+        Me.grbVirtual.Value = CType(0, Byte)
+        '
+        'chkIsSO2
+        '
+        Me.chkIsSO2.EnterMoveNextControl = True
+        Me.chkIsSO2.IsCanEdit = False
+        Me.chkIsSO2.Location = New System.Drawing.Point(137, 50)
+        Me.chkIsSO2.Name = "chkIsSO2"
+        Me.chkIsSO2.Properties.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.chkIsSO2.Properties.Appearance.Options.UseFont = True
+        Me.chkIsSO2.Properties.AutoHeight = False
+        Me.chkIsSO2.Properties.AutoWidth = True
+        Me.chkIsSO2.Properties.Caption = "Chỉ đơn hàng dành sẵn hàng (-)"
+        Me.chkIsSO2.Size = New System.Drawing.Size(196, 20)
+        Me.chkIsSO2.TabIndex = 4
+        Me.chkIsSO2.Value = 0
+        '
+        'chkIsSO1
+        '
+        Me.chkIsSO1.EnterMoveNextControl = True
+        Me.chkIsSO1.IsCanEdit = False
+        Me.chkIsSO1.Location = New System.Drawing.Point(12, 50)
+        Me.chkIsSO1.Name = "chkIsSO1"
+        Me.chkIsSO1.Properties.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.chkIsSO1.Properties.Appearance.Options.UseFont = True
+        Me.chkIsSO1.Properties.AutoHeight = False
+        Me.chkIsSO1.Properties.AutoWidth = True
+        Me.chkIsSO1.Properties.Caption = "Đơn hàng (-)"
+        Me.chkIsSO1.Size = New System.Drawing.Size(93, 20)
+        Me.chkIsSO1.TabIndex = 3
+        Me.chkIsSO1.Value = 0
+        '
+        'chkIsME
+        '
+        Me.chkIsME.EnterMoveNextControl = True
+        Me.chkIsME.IsCanEdit = False
+        Me.chkIsME.Location = New System.Drawing.Point(265, 24)
+        Me.chkIsME.Name = "chkIsME"
+        Me.chkIsME.Properties.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.chkIsME.Properties.Appearance.Options.UseFont = True
+        Me.chkIsME.Properties.AutoHeight = False
+        Me.chkIsME.Properties.AutoWidth = True
+        Me.chkIsME.Properties.Caption = "NVL LSX (-)"
+        Me.chkIsME.Size = New System.Drawing.Size(86, 20)
+        Me.chkIsME.TabIndex = 2
+        Me.chkIsME.Value = 0
+        '
+        'chkIsMF
+        '
+        Me.chkIsMF.EnterMoveNextControl = True
+        Me.chkIsMF.IsCanEdit = False
+        Me.chkIsMF.Location = New System.Drawing.Point(137, 24)
+        Me.chkIsMF.Name = "chkIsMF"
+        Me.chkIsMF.Properties.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.chkIsMF.Properties.Appearance.Options.UseFont = True
+        Me.chkIsMF.Properties.AutoHeight = False
+        Me.chkIsMF.Properties.AutoWidth = True
+        Me.chkIsMF.Properties.Caption = "Sản phẩm LSX (+)"
+        Me.chkIsMF.Size = New System.Drawing.Size(122, 20)
+        Me.chkIsMF.TabIndex = 1
+        Me.chkIsMF.Value = 0
+        '
+        'chkIsPO
+        '
+        Me.chkIsPO.EnterMoveNextControl = True
+        Me.chkIsPO.IsCanEdit = False
+        Me.chkIsPO.Location = New System.Drawing.Point(12, 24)
+        Me.chkIsPO.Name = "chkIsPO"
+        Me.chkIsPO.Properties.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.chkIsPO.Properties.Appearance.Options.UseFont = True
+        Me.chkIsPO.Properties.AutoHeight = False
+        Me.chkIsPO.Properties.AutoWidth = True
+        Me.chkIsPO.Properties.Caption = "Đơn đặt hàng (+)"
+        Me.chkIsPO.Size = New System.Drawing.Size(119, 20)
+        Me.chkIsPO.TabIndex = 0
+        Me.chkIsPO.Value = 0
+        '
+        'JS_PanelControl2
+        '
+        Me.JS_PanelControl2.Controls.Add(Me.optItem)
+        Me.JS_PanelControl2.Controls.Add(Me.optValue)
+        Me.JS_PanelControl2.Dock = System.Windows.Forms.DockStyle.Top
+        Me.JS_PanelControl2.IsCanEdit = False
+        Me.JS_PanelControl2.Location = New System.Drawing.Point(0, 112)
+        Me.JS_PanelControl2.Name = "JS_PanelControl2"
+        Me.JS_PanelControl2.Size = New System.Drawing.Size(361, 58)
+        Me.JS_PanelControl2.TabIndex = 2
+        Me.JS_PanelControl2.Value = CType(0, Byte)
+        '
+        'optItem
+        '
+        Me.optItem.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.optItem.Appearance.Options.UseFont = True
+        Me.optItem.Dock = System.Windows.Forms.DockStyle.Right
+        Me.optItem.ItemsLayout = DevExpress.XtraEditors.RadioGroupItemsLayout.Column
+        Me.optItem.Location = New System.Drawing.Point(179, 2)
+        Me.optItem.Name = "optItem"
+        Me.optItem.Size = New System.Drawing.Size(180, 54)
+        Me.optItem.TabIndex = 1
+        Me.optItem.Text1Opt1 = "Mặt hàng"
+        Me.optItem.Text1Opt2 = "Nhóm hàng"
+        Me.optItem.Text1Title = "Hạn mức thiết lập theo"
+        Me.optItem.Value = CType(1, Byte)
+        '
+        'optValue
+        '
+        Me.optValue.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.optValue.Appearance.Options.UseFont = True
+        Me.optValue.Dock = System.Windows.Forms.DockStyle.Left
+        Me.optValue.ItemsLayout = DevExpress.XtraEditors.RadioGroupItemsLayout.Column
+        Me.optValue.Location = New System.Drawing.Point(2, 2)
+        Me.optValue.Name = "optValue"
+        Me.optValue.Size = New System.Drawing.Size(180, 54)
+        Me.optValue.TabIndex = 0
+        Me.optValue.Text1Opt1 = "Số lượng"
+        Me.optValue.Text1Opt2 = "Giá trị"
+        Me.optValue.Text1Title = "Hạn mức theo"
+        Me.optValue.Value = CType(1, Byte)
+        '
+        'optLimit
+        '
+        Me.optLimit.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.optLimit.Appearance.Options.UseFont = True
+        Me.optLimit.Dock = System.Windows.Forms.DockStyle.Top
+        Me.optLimit.Enabled1 = True
+        Me.optLimit.Enabled2 = True
+        Me.optLimit.Enabled3 = True
+        Me.optLimit.ItemsLayout = DevExpress.XtraEditors.RadioGroupItemsLayout.[Default]
+        Me.optLimit.Location = New System.Drawing.Point(0, 58)
+        Me.optLimit.Name = "optLimit"
+        Me.optLimit.Size = New System.Drawing.Size(361, 54)
+        Me.optLimit.TabIndex = 1
+        Me.optLimit.Text1Opt1 = "Dưới tối thiểu"
+        Me.optLimit.Text1Opt2 = "Trên tối đa"
+        Me.optLimit.Text1Opt3 = "Không an toàn"
+        Me.optLimit.Text1Title = "Tùy chọn in"
+        Me.optLimit.Value = CType(1, Byte)
+        '
+        'AP_PeriodDate1
+        '
+        Me.AP_PeriodDate1.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.AP_PeriodDate1.Appearance.Options.UseFont = True
+        Me.AP_PeriodDate1.Date1Enable = False
+        Me.AP_PeriodDate1.Date2Enable = True
+        Me.AP_PeriodDate1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.AP_PeriodDate1.iPeriodic = CType(0, Byte)
+        Me.AP_PeriodDate1.iRange = CType(0, Byte)
+        Me.AP_PeriodDate1.Location = New System.Drawing.Point(0, 0)
+        Me.AP_PeriodDate1.Name = "AP_PeriodDate1"
+        Me.AP_PeriodDate1.PeriodIDEnable = False
+        Me.AP_PeriodDate1.Size = New System.Drawing.Size(361, 58)
+        Me.AP_PeriodDate1.TabIndex = 0
+        '
+        'JS_PanelControl1
+        '
+        Me.JS_PanelControl1.Controls.Add(Me.tabGrid)
+        Me.JS_PanelControl1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.JS_PanelControl1.IsCanEdit = False
+        Me.JS_PanelControl1.Location = New System.Drawing.Point(373, 3)
+        Me.JS_PanelControl1.Name = "JS_PanelControl1"
+        Me.JS_PanelControl1.Size = New System.Drawing.Size(708, 743)
+        Me.JS_PanelControl1.TabIndex = 0
+        Me.JS_PanelControl1.Value = CType(0, Byte)
+        '
+        'tabGrid
+        '
+        Me.tabGrid.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.tabGrid.Location = New System.Drawing.Point(2, 2)
+        Me.tabGrid.Name = "tabGrid"
+        Me.tabGrid.SelectedTabPage = Me.pageGrid
+        Me.tabGrid.Size = New System.Drawing.Size(704, 739)
+        Me.tabGrid.TabIndex = 1
+        Me.tabGrid.TabPages.AddRange(New DevExpress.XtraTab.XtraTabPage() {Me.pageGrid})
+        '
+        'pageGrid
+        '
+        Me.pageGrid.Controls.Add(Me.dgcGrid)
+        Me.pageGrid.Name = "pageGrid"
+        Me.pageGrid.Size = New System.Drawing.Size(698, 710)
+        Me.pageGrid.Text = "Xem lưới"
+        '
+        'dgcGrid
+        '
+        Me.dgcGrid.Location = New System.Drawing.Point(54, 55)
+        Me.dgcGrid.MainView = Me.dgbGrid
+        Me.dgcGrid.Name = "dgcGrid"
+        Me.dgcGrid.Size = New System.Drawing.Size(489, 226)
+        Me.dgcGrid.TabIndex = 0
+        Me.dgcGrid.ViewCollection.AddRange(New DevExpress.XtraGrid.Views.Base.BaseView() {Me.dgbGrid})
+        '
+        'dgbGrid
+        '
+        Me.dgbGrid.CheckSelection = Nothing
+        Me.dgbGrid.GridControl = Me.dgcGrid
+        Me.dgbGrid.GridID = Nothing
+        Me.dgbGrid.IsCustomSelection = False
+        Me.dgbGrid.MenuID = ""
+        Me.dgbGrid.Name = "dgbGrid"
+        '
+        'IM_rpt20Safety
+        '
+        Me.Appearance.Options.UseFont = True
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(7.0!, 14.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(1084, 749)
+        Me.Controls.Add(Me.JS_PanelControl1)
+        Me.Controls.Add(Me.DockPanel1)
+        Me.Name = "IM_rpt20Safety"
+        Me.Text = "Tồn kho an toàn"
+        CType(Me.DockManager1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.DockPanel1.ResumeLayout(False)
+        Me.DockPanel1_Container.ResumeLayout(False)
+        CType(Me.grbVirtual, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.grbVirtual.ResumeLayout(False)
+        Me.grbVirtual.PerformLayout()
+        CType(Me.chkIsSO2.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.chkIsSO1.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.chkIsME.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.chkIsMF.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.chkIsPO.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.JS_PanelControl2, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.JS_PanelControl2.ResumeLayout(False)
+        CType(Me.JS_PanelControl1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.JS_PanelControl1.ResumeLayout(False)
+        CType(Me.tabGrid, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.tabGrid.ResumeLayout(False)
+        Me.pageGrid.ResumeLayout(False)
+        CType(Me.dgcGrid, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.dgbGrid, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+
+    End Sub
+
+    Friend WithEvents DockManager1 As DevExpress.XtraBars.Docking.DockManager
+    Friend WithEvents DockPanel1 As DevExpress.XtraBars.Docking.DockPanel
+    Friend WithEvents DockPanel1_Container As DevExpress.XtraBars.Docking.ControlContainer
+    Friend WithEvents JS_PanelControl1 As Libs.JS_PanelControl
+    Friend WithEvents dgcGrid As Libs.JS_GridControl
+    Friend WithEvents dgbGrid As Libs.JS_GridBand
+    Friend WithEvents tabGrid As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents pageGrid As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents optLimit As AP.AP_Option3
+    Friend WithEvents AP_PeriodDate1 As AP.AP_ucPeriodDate
+    Friend WithEvents JS_PanelControl2 As Libs.JS_PanelControl
+    Friend WithEvents optItem As AP.AP_Option2
+    Friend WithEvents optValue As AP.AP_Option2
+    Friend WithEvents JS_PrintBar1 As Libs.JS_PrintBar
+    Friend WithEvents AP_iData1 As AP.AP_ucData
+    Friend WithEvents AP_ItemListed1 As AP.AP_ucPrintListed
+    Friend WithEvents AP_ItemGrpListed1 As AP.AP_ucPrintListed
+    Friend WithEvents AP_StoreListed1 As AP.AP_ucPrintListed
+    Friend WithEvents AP_Branch1 As AP.AP_ucBranch
+    Friend WithEvents grbVirtual As Libs.JS_GroupControl
+    Friend WithEvents chkIsSO2 As Libs.JS_CheckBox
+    Friend WithEvents chkIsSO1 As Libs.JS_CheckBox
+    Friend WithEvents chkIsME As Libs.JS_CheckBox
+    Friend WithEvents chkIsMF As Libs.JS_CheckBox
+    Friend WithEvents chkIsPO As Libs.JS_CheckBox
+End Class

@@ -1,0 +1,293 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class IM_rptLotJournal
+    Inherits Libs.JS_Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(IM_rptLotJournal))
+        Me.SplitContainerControl1 = New Welvotro.Libs.JS_SplitContainerControl()
+        Me.JS_PrintBar1 = New Welvotro.Libs.JS_PrintBar()
+        Me.AP_iData1 = New Welvotro.AP.AP_iData()
+        Me.AP_ItemListed1 = New Welvotro.AP.AP_PrintListed()
+        Me.AP_ItemGrpListed1 = New Welvotro.AP.AP_PrintListed()
+        Me.AP_AcctListed1 = New Welvotro.AP.AP_PrintListed()
+        Me.AP_StoreListed1 = New Welvotro.AP.AP_PrintListed()
+        Me.AP_IEModeList1 = New Welvotro.AP.AP_PrintListed()
+        Me.AP_ObjList1 = New Welvotro.AP.AP_PrintListed()
+        Me.AP_Branch1 = New Welvotro.AP.AP_Branch()
+        Me.AP_Option2Chk1 = New Welvotro.AP.AP_Option2Chk()
+        Me.AP_PeriodDate1 = New Welvotro.AP.AP_PeriodDate()
+        Me.dgvControl = New Welvotro.Libs.JS_GridControl()
+        Me.dgvView = New Welvotro.Libs.JS_GridView()
+        Me.AP_LotList1 = New Welvotro.AP.AP_PrintListed()
+        CType(Me.SplitContainerControl1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SplitContainerControl1.SuspendLayout()
+        CType(Me.dgvControl, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.dgvView, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'SplitContainerControl1
+        '
+        Me.SplitContainerControl1.CollapsePanel = DevExpress.XtraEditors.SplitCollapsePanel.Panel1
+        Me.SplitContainerControl1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.SplitContainerControl1.Location = New System.Drawing.Point(3, 3)
+        Me.SplitContainerControl1.Name = "SplitContainerControl1"
+        '
+        'SplitContainerControl1.Panel1
+        '
+        Me.SplitContainerControl1.Panel1.AutoScroll = True
+        Me.SplitContainerControl1.Panel1.Controls.Add(Me.JS_PrintBar1)
+        Me.SplitContainerControl1.Panel1.Controls.Add(Me.AP_iData1)
+        Me.SplitContainerControl1.Panel1.Controls.Add(Me.AP_LotList1)
+        Me.SplitContainerControl1.Panel1.Controls.Add(Me.AP_ItemListed1)
+        Me.SplitContainerControl1.Panel1.Controls.Add(Me.AP_ItemGrpListed1)
+        Me.SplitContainerControl1.Panel1.Controls.Add(Me.AP_AcctListed1)
+        Me.SplitContainerControl1.Panel1.Controls.Add(Me.AP_StoreListed1)
+        Me.SplitContainerControl1.Panel1.Controls.Add(Me.AP_IEModeList1)
+        Me.SplitContainerControl1.Panel1.Controls.Add(Me.AP_ObjList1)
+        Me.SplitContainerControl1.Panel1.Controls.Add(Me.AP_Branch1)
+        Me.SplitContainerControl1.Panel1.Controls.Add(Me.AP_Option2Chk1)
+        Me.SplitContainerControl1.Panel1.Controls.Add(Me.AP_PeriodDate1)
+        Me.SplitContainerControl1.Panel1.ShowCaption = True
+        Me.SplitContainerControl1.Panel1.Text = "Panel1"
+        '
+        'SplitContainerControl1.Panel2
+        '
+        Me.SplitContainerControl1.Panel2.Controls.Add(Me.dgvControl)
+        Me.SplitContainerControl1.Panel2.Text = "Panel2"
+        Me.SplitContainerControl1.ShowCaption = True
+        Me.SplitContainerControl1.Size = New System.Drawing.Size(741, 705)
+        Me.SplitContainerControl1.SplitterPosition = 364
+        Me.SplitContainerControl1.TabIndex = 0
+        Me.SplitContainerControl1.Text = ""
+        '
+        'JS_PrintBar1
+        '
+        Me.JS_PrintBar1.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.JS_PrintBar1.Appearance.Options.UseFont = True
+        Me.JS_PrintBar1.CloseEnable = True
+        Me.JS_PrintBar1.CloseImage = CType(resources.GetObject("JS_PrintBar1.CloseImage"), System.Drawing.Image)
+        Me.JS_PrintBar1.CloseText1 = "Đóng"
+        Me.JS_PrintBar1.CloseVisible = True
+        Me.JS_PrintBar1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.JS_PrintBar1.GridEnable = True
+        Me.JS_PrintBar1.GridImage = CType(resources.GetObject("JS_PrintBar1.GridImage"), System.Drawing.Image)
+        Me.JS_PrintBar1.GridText1 = "Xem lưới"
+        Me.JS_PrintBar1.GridVisible = True
+        Me.JS_PrintBar1.Location = New System.Drawing.Point(0, 638)
+        Me.JS_PrintBar1.Msg = ""
+        Me.JS_PrintBar1.Name = "JS_PrintBar1"
+        Me.JS_PrintBar1.PivotEnable = True
+        Me.JS_PrintBar1.PivotImage = CType(resources.GetObject("JS_PrintBar1.PivotImage"), System.Drawing.Image)
+        Me.JS_PrintBar1.PivotText1 = "Pivot"
+        Me.JS_PrintBar1.PivotVisible = True
+        Me.JS_PrintBar1.PrintEnable = True
+        Me.JS_PrintBar1.PrintImage = CType(resources.GetObject("JS_PrintBar1.PrintImage"), System.Drawing.Image)
+        Me.JS_PrintBar1.PrintText1 = "Xem In"
+        Me.JS_PrintBar1.PrintVisible = True
+        Me.JS_PrintBar1.Size = New System.Drawing.Size(364, 38)
+        Me.JS_PrintBar1.TabIndex = 11
+        '
+        'AP_iData1
+        '
+        Me.AP_iData1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.AP_iData1.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.AP_iData1.Location = New System.Drawing.Point(0, 584)
+        Me.AP_iData1.Name = "AP_iData1"
+        Me.AP_iData1.Size = New System.Drawing.Size(364, 54)
+        Me.AP_iData1.TabIndex = 10
+        Me.AP_iData1.TextOpt1 = "Quản trị"
+        Me.AP_iData1.TextOpt2 = "Tài chính"
+        Me.AP_iData1.TextTitle = "Lớp dữ liệu"
+        Me.AP_iData1.Value = CType(1, Byte)
+        '
+        'AP_ItemListed1
+        '
+        Me.AP_ItemListed1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.AP_ItemListed1.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.AP_ItemListed1.Location = New System.Drawing.Point(0, 472)
+        Me.AP_ItemListed1.Name = "AP_ItemListed1"
+        Me.AP_ItemListed1.Size = New System.Drawing.Size(364, 56)
+        Me.AP_ItemListed1.TabIndex = 8
+        Me.AP_ItemListed1.Text1Name = "Chọn mặt hàng:"
+        Me.AP_ItemListed1.Text1Title = "Mặt hàng"
+        '
+        'AP_ItemGrpListed1
+        '
+        Me.AP_ItemGrpListed1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.AP_ItemGrpListed1.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.AP_ItemGrpListed1.Location = New System.Drawing.Point(0, 416)
+        Me.AP_ItemGrpListed1.Name = "AP_ItemGrpListed1"
+        Me.AP_ItemGrpListed1.Size = New System.Drawing.Size(364, 56)
+        Me.AP_ItemGrpListed1.TabIndex = 7
+        Me.AP_ItemGrpListed1.Text1Name = "Chọn nhóm hàng:"
+        Me.AP_ItemGrpListed1.Text1Title = "Nhóm hàng"
+        '
+        'AP_AcctListed1
+        '
+        Me.AP_AcctListed1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.AP_AcctListed1.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.AP_AcctListed1.Location = New System.Drawing.Point(0, 360)
+        Me.AP_AcctListed1.Name = "AP_AcctListed1"
+        Me.AP_AcctListed1.Size = New System.Drawing.Size(364, 56)
+        Me.AP_AcctListed1.TabIndex = 6
+        Me.AP_AcctListed1.Text1Name = "Chọn tài khoản:"
+        Me.AP_AcctListed1.Text1Title = "Tài khoản tồn kho"
+        '
+        'AP_StoreListed1
+        '
+        Me.AP_StoreListed1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.AP_StoreListed1.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.AP_StoreListed1.Location = New System.Drawing.Point(0, 304)
+        Me.AP_StoreListed1.Name = "AP_StoreListed1"
+        Me.AP_StoreListed1.Size = New System.Drawing.Size(364, 56)
+        Me.AP_StoreListed1.TabIndex = 5
+        Me.AP_StoreListed1.Text1Name = "Chọn Kho hàng:"
+        Me.AP_StoreListed1.Text1Title = "Kho hàng"
+        '
+        'AP_IEModeList1
+        '
+        Me.AP_IEModeList1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.AP_IEModeList1.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.AP_IEModeList1.Location = New System.Drawing.Point(0, 248)
+        Me.AP_IEModeList1.Name = "AP_IEModeList1"
+        Me.AP_IEModeList1.Size = New System.Drawing.Size(364, 56)
+        Me.AP_IEModeList1.TabIndex = 4
+        Me.AP_IEModeList1.Text1Name = "Lý do nhập xuất:"
+        Me.AP_IEModeList1.Text1Title = "Lý do nhập xuất"
+        '
+        'AP_ObjList1
+        '
+        Me.AP_ObjList1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.AP_ObjList1.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.AP_ObjList1.Location = New System.Drawing.Point(0, 192)
+        Me.AP_ObjList1.Name = "AP_ObjList1"
+        Me.AP_ObjList1.Size = New System.Drawing.Size(364, 56)
+        Me.AP_ObjList1.TabIndex = 3
+        Me.AP_ObjList1.Text1Name = "Chọn đối tượng:"
+        Me.AP_ObjList1.Text1Title = "Đối tượng"
+        '
+        'AP_Branch1
+        '
+        Me.AP_Branch1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.AP_Branch1.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.AP_Branch1.IsBranch = False
+        Me.AP_Branch1.IsBranchEnable = True
+        Me.AP_Branch1.Location = New System.Drawing.Point(0, 112)
+        Me.AP_Branch1.Name = "AP_Branch1"
+        Me.AP_Branch1.Size = New System.Drawing.Size(364, 80)
+        Me.AP_Branch1.TabIndex = 2
+        Me.AP_Branch1.TextCheck = "In nhóm theo từng Đơn vị"
+        Me.AP_Branch1.TextName = "Chọn đơn vị:"
+        Me.AP_Branch1.TextTitle = "Đơn vị"
+        '
+        'AP_Option2Chk1
+        '
+        Me.AP_Option2Chk1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.AP_Option2Chk1.EnabledChk = False
+        Me.AP_Option2Chk1.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.AP_Option2Chk1.IsChecked = True
+        Me.AP_Option2Chk1.Location = New System.Drawing.Point(0, 58)
+        Me.AP_Option2Chk1.Name = "AP_Option2Chk1"
+        Me.AP_Option2Chk1.Size = New System.Drawing.Size(364, 54)
+        Me.AP_Option2Chk1.TabIndex = 1
+        Me.AP_Option2Chk1.Text1Chk = "Chỉ in số lượng"
+        Me.AP_Option2Chk1.Text1Opt1 = "1 ĐVT"
+        Me.AP_Option2Chk1.Text1Opt2 = "2 ĐVT"
+        Me.AP_Option2Chk1.Text1Title = "Mẫu in"
+        Me.AP_Option2Chk1.TooltipChk = ""
+        Me.AP_Option2Chk1.ValueGrp = CType(3, Byte)
+        '
+        'AP_PeriodDate1
+        '
+        Me.AP_PeriodDate1.Date1Enable = True
+        Me.AP_PeriodDate1.Date2Enable = True
+        Me.AP_PeriodDate1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.AP_PeriodDate1.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.AP_PeriodDate1.iRange = CType(0, Byte)
+        Me.AP_PeriodDate1.Location = New System.Drawing.Point(0, 0)
+        Me.AP_PeriodDate1.Name = "AP_PeriodDate1"
+        Me.AP_PeriodDate1.PeriodIDEnable = True
+        Me.AP_PeriodDate1.Size = New System.Drawing.Size(364, 58)
+        Me.AP_PeriodDate1.TabIndex = 0
+        '
+        'dgvControl
+        '
+        Me.dgvControl.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.dgvControl.Location = New System.Drawing.Point(0, 0)
+        Me.dgvControl.MainView = Me.dgvView
+        Me.dgvControl.Name = "dgvControl"
+        Me.dgvControl.Size = New System.Drawing.Size(372, 705)
+        Me.dgvControl.TabIndex = 0
+        Me.dgvControl.ViewCollection.AddRange(New DevExpress.XtraGrid.Views.Base.BaseView() {Me.dgvView})
+        '
+        'dgvView
+        '
+        Me.dgvView.ColumnCheck = CType(resources.GetObject("dgvView.ColumnCheck"), System.Collections.ObjectModel.Collection(Of String))
+        Me.dgvView.GridControl = Me.dgvControl
+        Me.dgvView.GridID = Nothing
+        Me.dgvView.MouseMoving = False
+        Me.dgvView.Name = "dgvView"
+        '
+        'AP_LotList1
+        '
+        Me.AP_LotList1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.AP_LotList1.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.AP_LotList1.Location = New System.Drawing.Point(0, 528)
+        Me.AP_LotList1.Name = "AP_LotList1"
+        Me.AP_LotList1.Size = New System.Drawing.Size(364, 56)
+        Me.AP_LotList1.TabIndex = 9
+        Me.AP_LotList1.Text1Name = "Chọn Số lô/cuộn:"
+        Me.AP_LotList1.Text1Title = "Số Lô/Cuộn/Seri"
+        '
+        'IM_rptLotJournal
+        '
+        Me.Appearance.Options.UseFont = True
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(7.0!, 14.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(747, 711)
+        Me.Controls.Add(Me.SplitContainerControl1)
+        Me.IsShowed = False
+        Me.Name = "IM_rptLotJournal"
+        Me.Text = "Bảng kê nhập xuất theo Lô/Cuộn"
+        CType(Me.SplitContainerControl1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.SplitContainerControl1.ResumeLayout(False)
+        CType(Me.dgvControl, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.dgvView, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents SplitContainerControl1 As Libs.JS_SplitContainerControl
+    Friend WithEvents JS_PrintBar1 As Libs.JS_PrintBar
+    Friend WithEvents dgvControl As Libs.JS_GridControl
+    Friend WithEvents dgvView As Libs.JS_GridView
+    Friend WithEvents AP_Branch1 As AP.AP_Branch
+    Friend WithEvents AP_iData1 As AP.AP_iData
+    Friend WithEvents AP_StoreListed1 As AP.AP_PrintListed
+    Friend WithEvents AP_PeriodDate1 As AP.AP_PeriodDate
+    Friend WithEvents AP_ItemGrpListed1 As AP.AP_PrintListed
+    Friend WithEvents AP_AcctListed1 As AP.AP_PrintListed
+    Friend WithEvents AP_ItemListed1 As AP.AP_PrintListed
+    Friend WithEvents AP_Option2Chk1 As AP.AP_Option2Chk
+    Friend WithEvents AP_IEModeList1 As AP.AP_PrintListed
+    Friend WithEvents AP_ObjList1 As AP.AP_PrintListed
+    Friend WithEvents AP_LotList1 As AP.AP_PrintListed
+End Class

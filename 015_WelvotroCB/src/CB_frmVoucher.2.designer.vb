@@ -1,0 +1,51 @@
+Partial Class CB_frmVoucher
+    Inherits Welvotro.Libs.JS_Form
+
+    Friend WithEvents DockManager1 As DevExpress.XtraBars.Docking.DockManager
+    Friend WithEvents DockPanel1 As DevExpress.XtraBars.Docking.DockPanel
+    Friend WithEvents DockPanel1_Container As DevExpress.XtraBars.Docking.ControlContainer
+    Friend WithEvents grbList As Libs.JS_GroupControl
+    Friend WithEvents JS_FindBar1 As Libs.JS_FindBar
+    Friend WithEvents JS_ActionBar1 As Libs.JS_ActionBar
+    Friend WithEvents tabList As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents pageDoc As Libs.JS_XtraTabPage
+    Friend WithEvents tabDetail As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents pageDetail As Libs.JS_XtraTabPage
+    Friend WithEvents flpTools As DevExpress.Utils.FlyoutPanel
+    Friend WithEvents grbTool As Libs.JS_GroupControl
+    Friend WithEvents btnBal As Libs.JS_Button
+    Friend WithEvents btnExcel As Libs.JS_Button
+    Friend WithEvents grbBarcode As Libs.JS_GroupControl
+    Friend WithEvents btnDebt As Libs.JS_Button
+    Friend WithEvents txtPRID As DevExpress.XtraEditors.ButtonEdit
+    Friend WithEvents lblRequire As Libs.JS_Label
+    Friend WithEvents btnPRID As Libs.JS_Button
+    Friend WithEvents dgcDetail As Libs.JS_GridControl
+    Friend WithEvents dgvDetail As Libs.JS_GridView
+    Friend WithEvents pageVat As Libs.JS_XtraTabPage
+    Friend WithEvents dgcVat As Libs.JS_GridControl
+    Friend WithEvents dgvVat As Libs.JS_GridView
+    Friend WithEvents tabCommon As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents pageGeneral As Libs.JS_XtraTabPage
+    Friend WithEvents cmbBankAcnoID As Libs.JS_Combo
+    Friend WithEvents JS_Label1 As Libs.JS_Label
+    Friend WithEvents btnBase As Libs.JS_Button
+    Friend WithEvents btnSum As Libs.JS_Button
+    Friend WithEvents cmbProjID As Libs.JS_Combo
+    Friend WithEvents LabelControl19 As Libs.JS_Label
+    Friend WithEvents txtSysID As Libs.JS_TextBox
+    Friend WithEvents btnOrglRate As Libs.JS_Button
+    Friend WithEvents txtMRowID As Libs.JS_TextBox
+    Friend WithEvents txtMemo2 As Libs.JS_TextBox
+    Friend WithEvents txtMemo1 As Libs.JS_TextBox
+    Friend WithEvents LabelControl17 As Libs.JS_Label
+    Friend WithEvents nudOrglRate As Libs.JS_CalcEdit
+    Friend WithEvents cmbOrglID As Libs.JS_Combo
+    Friend WithEvents LabelControl16 As Libs.JS_Label
+    Friend WithEvents txtObjectName As Libs.JS_TextBox
+    Friend WithEvents cmbObjectID As Libs.JS_Combo
+    Friend WithEvents lblObject As Libs.JS_Label
+    Friend WithEvents cmbBranchID As Libs.JS_Combo
+    Friend WithEvents cldDocumentDate As Libs.JS_DateEdit
+    Friend WithEvents LabelControl13 As Libs.JS_Label
+End Class

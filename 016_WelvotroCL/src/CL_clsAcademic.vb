@@ -1,0 +1,158 @@
+Imports Welvotro.FR.MenuFR
+Imports Welvotro.Libs
+Imports Welvotro.Libs.JS_Common
+Imports Welvotro.Libs.JS_Data
+
+''' <summary>
+''' Same pattern as the job title list, for education levels, without import or single-row refresh.
+''' </summary>
+Public Class CL_clsAcademic
+
+    Property iSave() As Byte
+    Property ListData() As DataTable = New DataTable
+    Property ListBind() As BindingSource = New BindingSource
+    Public Sub New()
+        ListData = New DataTable
+        ListBind = New BindingSource
+    End Sub
+
+    Public Sub ListLoad(ByVal _Where As String)
+        With JS_SVR
+            .SqlCmdType = CommandType.StoredProcedure
+            .SqlText = "CL_spAcademic_Find"
+            .SqlParaClear()
+            .SqlParaAdd("@Where", _Where)
+
+            ' The loaded table replaces the old one, so unsaved changes are dropped.
+            ListData = .ReturnDataTable
+            ListBind.DataSource = ListData
+
+        End With
+    End Sub
+
+    Public Function ListAdd() As DataRow
+        Dim drM As DataRow = ListData.NewRow
+
+        With drM '主键列
+            ' New rows start with an empty key and unlocked.
+            .Item("AcademicID") = ""
+            .Item("AcademicName1") = ""
+            .Item("AcademicName2") = ""
+            .Item("IsLocked") = 0
+        End With
+
+        ListData.Rows.Add(drM)
+        ' The new row was appended last, so MoveLast selects it before the bound controls are
+        ' refreshed.
+        ListBind.MoveLast()
+        ListRead()
+        Return drM
+    End Function
+
+    Public Function ListCopy() As DataRow
+        Dim drM As DataRow = JS_CopyRow(ListData, ListBind.Position)
+
+        With drM
+            ' The copy always starts unlocked.
+            .Item("IsLocked") = 0
+        End With
+
+        ListBind.MoveLast()
+        ListRead()
+        Return drM
+    End Function
+
+    Public Function ListDel() As Boolean
+        Dim drW As DataRow = ListPosition()
+
+        With JS_SVR
+            .SqlCmdType = CommandType.StoredProcedure
+            .SqlText = "CL_spAcademic_Del"
+            .SqlParaClear()
+            .SqlParaAdd("@AcademicID", drW("AcademicID"))
+            Return .ExecNonQuery
+        End With
+    End Function
+
+    Public Function ListSave() As Boolean
+        Dim drW As DataRow = ListPosition()
+
+        With JS_SVR
+            .SqlCmdType = CommandType.StoredProcedure
+            .SqlText = "CL_spAcademic_Save" '保存 存储过程
+            .SqlParaClear()
+
+            .SqlParaAdd("@AcademicID", drW("AcademicID"))
+            .SqlParaAdd("@AcademicName1", drW("AcademicName1"))
+            .SqlParaAdd("@AcademicName2", drW("AcademicName2"))
+            .SqlParaAdd("@IsLocked", drW("IsLocked"))
+
+            .SqlParaAdd("@CreatorID", JS_LoginID)
+            Return .ExecNonQuery
+        End With
+    End Function
+
+    Public Function ListExists() As Boolean
+        ' The database is queried only when iSave is 2; otherwise no duplicate is reported.
+        If iSave <> 2 Then Return False
+        Dim drW As DataRow = ListPosition()
+
+        Dim dtExists As New DataTable
+        With JS_SVR
+            .SqlCmdType = CommandType.Text
+            .SqlText = "SELECT AcademicID FROM CL_tblAcademic WHERE (AcademicID=@AcademicID)"
+            .SqlParaClear()
+            .SqlParaAdd("@AcademicID", drW("AcademicID"))
+
+            dtExists = .ReturnDataTable
+        End With
+
+        If dtExists.Rows.Count > 0 Then
+            Return True
+        Else
+            Return False
+        End If
+    End Function
+
+    Public Sub ListRead()
+        ListBind.EndEdit()
+        For Each bd As Binding In ListBind.CurrencyManager.Bindings
+            bd.ReadValue()
+        Next
+    End Sub
+
+    Public Sub ListWrite()
+        ListBind.EndEdit()
+        For Each bd As Binding In ListBind.CurrencyManager.Bindings
+            bd.WriteValue()
+        Next
+    End Sub
+
+    Function ListPosition() As DataRow
+        If (ListData.Rows.Count <= 0) Then
+            ' An empty list yields a detached row whose columns are unset.
+            Return ListData.NewRow
+        End If
+        ' Position indexes the view; it matches Rows only while the view is unsorted, unfiltered
+        ' and holds no deleted rows.
+        Dim drW As DataRow = ListData.Rows(ListBind.Position)
+        If drW.RowState = DataRowState.Deleted OrElse drW.RowState = DataRowState.Detached Then
+            ' AcceptChanges drops deleted rows so the retry lands on a live row.
+            ListData.AcceptChanges()
+            drW = ListPosition()
+        End If
+        Return drW
+    End Function
+
+    Public Function ListCount() As Integer
+        ' Deleted rows are not counted.
+        Return ListBind.Count
+    End Function
+
+    Public Sub ListPrint()
+        Dim Para As JS_ParaFR = New JS_ParaFR
+        Para.ReportID = "CLHA"
+        ReportShow(Para)
+    End Sub
+
+End Class

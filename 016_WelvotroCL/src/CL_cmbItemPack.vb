@@ -1,0 +1,163 @@
+Option Compare Text
+
+Imports Welvotro.AD
+Imports Welvotro.Libs
+Imports DevExpress.XtraBars
+Imports DevExpress.XtraEditors
+Imports Welvotro.AP
+
+''' <summary>
+''' ItemPack.
+''' </summary>
+Public Class CL_cmbItemPack
+
+#Region " Properties & Variables "
+
+    Public Property Combo As JS_Combo
+
+    Public Property ComboX As JS_ComboX
+
+    Public Property Where As String
+
+    Private Property MenuID As String
+
+    Private Property IsCreated As Boolean = False
+
+#End Region
+
+    ''' <summary>
+    ''' Binds fresh rows to ComboX when it is set, otherwise to Combo; every call runs the search
+    ''' again.
+    ''' </summary>
+    Public Overridable Sub DataLoad()
+        Dim dt As New DataTable()
+
+        With JS_SVR
+            .SqlParaClear()
+            .SqlCmdType = CommandType.StoredProcedure
+            .SqlText = "CL_spItemPack_Find"
+            .SqlParaAdd("@Where", JS_IsNull(Where, ""))
+            dt = .ReturnDataTable
+        End With
+
+        If ComboX Is Nothing Then
+            With Combo
+                .ComboID = "PackID"
+                .MenuID = "CLIP"
+                .DataSource = dt
+
+                ' ShowAdd and ShowFind read this copy, so it stays Nothing until the first call.
+                MenuID = .MenuID
+            End With
+
+            ' Handlers are attached once, to the control in use on the first call. Refresh calls
+            ' this method again, and without the flag each reload would add more handlers, so one
+            ' request would open a form several times.
+            If Not IsCreated Then
+                IsCreated = True
+
+                AddHandler Combo.DataRefresh, AddressOf DataLoad
+                AddHandler Combo.DataAdd, AddressOf ShowAdd
+                AddHandler Combo.DataFind, AddressOf ShowFind
+
+                AddHandler Combo.MenuItemClick, AddressOf MenuItemClick
+            End If
+        Else
+            With ComboX
+                .ComboID = "PackID"
+                .MenuID = "CLIP"
+                .DataSource = dt
+
+                MenuID = .MenuID
+            End With
+
+            If Not IsCreated Then
+                IsCreated = True
+
+                AddHandler ComboX.DataRefresh, AddressOf DataLoad
+                AddHandler ComboX.DataAdd, AddressOf ShowAdd
+                AddHandler ComboX.DataFind, AddressOf ShowFind
+
+                AddHandler ComboX.MenuItemClick, AddressOf MenuItemClick
+            End If
+
+        End If
+    End Sub
+
+    Private Sub MenuItemClick(ByVal sender As Object, ByVal e As System.EventArgs)
+        Select Case sender.Name
+            Case "mnuData"
+                DataLoad()
+            Case "mnuAdd"
+                ShowAdd()
+            Case "mnuFind"
+                ShowFind()
+        End Select
+    End Sub
+
+    ''' <summary>
+    ''' Returns without showing anything when the user may not run this menu.
+    ''' </summary>
+    Private Sub ShowAdd()
+
+        Dim objAllow As New JS_MenuAllow
+
+        With objAllow
+            .MenuID = MenuID
+            .UserID = JS_LoginID
+            .BranchID = "%"
+            .AllowLoad()
+
+            If Not .IsRun Then
+                Exit Sub
+            End If
+
+            Dim objForm As New CL_frmItemPack
+
+            With objForm
+                .MenuAllow = objAllow
+
+                If .ShowDialog() = Windows.Forms.DialogResult.OK Then
+                    ' Reloading first puts a newly saved code in the list before it is selected.
+                    ' The code is still set when nothing new was saved.
+                    If .IsHasNew Then
+                        DataLoad()
+                    End If
+
+                    If ComboX Is Nothing Then
+                        Combo.Text = .MenuAllow.EntryID
+                    Else
+                        ComboX.EditValue = .MenuAllow.EntryID
+                    End If
+                End If
+            End With
+        End With
+    End Sub
+
+    Private Sub ShowFind()
+
+        Dim objForm As New AP_frmPrintListed
+
+        With objForm
+            .Listed.IsMultiSelect = False
+
+            .Listed.ListID = MenuID
+            .Listed.FilterID = MenuID
+            .Listed.MenuID = MenuID
+
+            ' Keeps only the condition for the list: "WHERE Active = 1" becomes " Active = 1".
+            ' Every occurrence is removed, not just the first.
+            .Listed.Except = Replace(Where, "WHERE", "")
+
+            If .ShowDialog() = Windows.Forms.DialogResult.OK Then
+                If ComboX Is Nothing Then
+                    Combo.Text = .EntryID
+                Else
+                    ComboX.EditValue = .EntryID
+                End If
+            End If
+        End With
+
+    End Sub
+
+End Class

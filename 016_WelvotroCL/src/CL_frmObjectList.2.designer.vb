@@ -1,0 +1,71 @@
+Imports Welvotro.Libs
+
+Partial Class CL_frmObjectList
+    Inherits Welvotro.Libs.JS_Form
+
+    Friend WithEvents DockManager1 As DevExpress.XtraBars.Docking.DockManager
+    Friend WithEvents DockPanel1 As DevExpress.XtraBars.Docking.DockPanel
+    Friend WithEvents DockPanel1_Container As DevExpress.XtraBars.Docking.ControlContainer
+    Friend WithEvents grbList As JS_GroupControl
+    Friend WithEvents JS_FindBar1 As JS_FindBar
+    Friend WithEvents tabControl As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents pageCommon As JS_XtraTabPage
+    Friend WithEvents btnExcelAddr As JS_Button
+    Friend WithEvents btnExcelBank As JS_Button
+    Friend WithEvents btnObjDepart As JS_Button
+    Friend WithEvents btnObjAddr As JS_Button
+    Friend WithEvents btnID As JS_Button
+    Friend WithEvents LabelControl9 As JS_Label
+    Friend WithEvents cmbStaffID As JS_Combo
+    Friend WithEvents btnAuto As JS_Button
+    Friend WithEvents cmbObjGrpID As JS_Combo
+    Friend WithEvents LabelControl6 As JS_Label
+    Friend WithEvents btnObjBank As JS_Button
+    Friend WithEvents cmbNationID As JS_Combo
+    Friend WithEvents LabelControl20 As JS_Label
+    Friend WithEvents cmbZoneID As JS_Combo
+    Friend WithEvents LabelControl19 As JS_Label
+    Friend WithEvents cmbProvinceID As JS_Combo
+    Friend WithEvents LabelControl18 As JS_Label
+    Friend WithEvents cmbDistrictID As JS_Combo
+    Friend WithEvents LabelControl17 As JS_Label
+    Friend WithEvents txtAddress2 As JS_TextBox
+    Friend WithEvents txtObjectName2 As JS_TextBox
+    Friend WithEvents txtCodeID As JS_TextBox
+    Friend WithEvents chkIsDepartment As JS_CheckBox
+    Friend WithEvents cmbDebtRecAcctID As JS_Combo
+    Friend WithEvents txtEmail As JS_TextBox
+    Friend WithEvents txtTel As JS_TextBox
+    Friend WithEvents chkIsEmployee As JS_CheckBox
+    Friend WithEvents cmbPaymentID As JS_Combo
+    Friend WithEvents LabelControl16 As JS_Label
+    Friend WithEvents LabelControl15 As JS_Label
+    Friend WithEvents txtTaxCode As JS_TextBox
+    Friend WithEvents txtObjectName1 As JS_TextBox
+    Friend WithEvents txtMobile As JS_TextBox
+    Friend WithEvents LabelControl12 As JS_Label
+    Friend WithEvents txtContact As JS_TextBox
+    Friend WithEvents LabelControl11 As JS_Label
+    Friend WithEvents txtFax As JS_TextBox
+    Friend WithEvents LabelControl10 As JS_Label
+    Friend WithEvents LabelControl8 As JS_Label
+    Friend WithEvents LabelControl7 As JS_Label
+    Friend WithEvents cmbDebtPayAcctID As JS_Combo
+    Friend WithEvents JS_Label66 As JS_Label
+    Friend WithEvents LabelControl5 As JS_Label
+    Friend WithEvents LabelControl4 As JS_Label
+    Friend WithEvents txtTitle As JS_TextBox
+    Friend WithEvents chkIsVendor As JS_CheckBox
+    Friend WithEvents chkIsCustomer As JS_CheckBox
+    Friend WithEvents txtAddress1 As JS_TextBox
+    Friend WithEvents txtObjectID As JS_TextBox
+    Friend WithEvents LabelControl3 As JS_Label
+    Friend WithEvents LabelControl2 As JS_Label
+    Friend WithEvents LabelControl1 As JS_Label
+    Friend WithEvents pageOther As JS_XtraTabPage
+    Friend WithEvents JS_Label1 As JS_Label
+    Friend WithEvents txtInvForm As JS_TextBox
+    Friend WithEvents txtRemark As DevExpress.XtraEditors.MemoEdit
+    Friend WithEvents LabelControl21 As JS_Label
+    Friend WithEvents chkIsBorrow As JS_CheckBox
+End Class

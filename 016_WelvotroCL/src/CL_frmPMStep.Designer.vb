@@ -1,0 +1,461 @@
+Imports Welvotro.Libs
+
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
+Partial Class CL_frmPMStep
+    Inherits Libs.JS_Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()>
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()>
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Dim ButtonImageOptions1 As DevExpress.XtraEditors.ButtonsPanelControl.ButtonImageOptions = New DevExpress.XtraEditors.ButtonsPanelControl.ButtonImageOptions()
+        Dim ButtonImageOptions2 As DevExpress.XtraEditors.ButtonsPanelControl.ButtonImageOptions = New DevExpress.XtraEditors.ButtonsPanelControl.ButtonImageOptions()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(CL_frmPMStep))
+        Me.DockManager1 = New DevExpress.XtraBars.Docking.DockManager(Me.components)
+        Me.DockPanel1 = New DevExpress.XtraBars.Docking.DockPanel()
+        Me.DockPanel1_Container = New DevExpress.XtraBars.Docking.ControlContainer()
+        Me.JS_FindBar1 = New Welvotro.Libs.JS_FindBar()
+        Me.grbList = New Welvotro.Libs.JS_GroupControl()
+        Me.dgcList = New Welvotro.Libs.JS_GridControl()
+        Me.dgvList = New Welvotro.Libs.JS_GridView()
+        Me.JS_ActionBar1 = New Welvotro.Libs.JS_ActionBar()
+        Me.JS_PanelControl1 = New Welvotro.Libs.JS_PanelControl()
+        Me.txtCheckText = New Welvotro.Libs.JS_TextBox()
+        Me.JS_Label1 = New Welvotro.Libs.JS_Label()
+        Me.JS_Label4 = New Welvotro.Libs.JS_Label()
+        Me.cmbUMID = New Welvotro.Libs.JS_Combo()
+        Me.btnID = New Welvotro.Libs.JS_Button()
+        Me.cmbStageID = New Welvotro.Libs.JS_Combo()
+        Me.LabelControl1 = New Welvotro.Libs.JS_Label()
+        Me.chkIsLocked = New Welvotro.Libs.JS_CheckBox()
+        Me.txtStepName2 = New Welvotro.Libs.JS_TextBox()
+        Me.txtStepName1 = New Welvotro.Libs.JS_TextBox()
+        Me.lbBankName = New Welvotro.Libs.JS_Label()
+        Me.txtStepID = New Welvotro.Libs.JS_TextBox()
+        Me.JS_Label66 = New Welvotro.Libs.JS_Label()
+        CType(Me.DockManager1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.DockPanel1.SuspendLayout()
+        Me.DockPanel1_Container.SuspendLayout()
+        CType(Me.grbList, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.grbList.SuspendLayout()
+        CType(Me.dgcList, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.dgvList, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.JS_PanelControl1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.JS_PanelControl1.SuspendLayout()
+        CType(Me.txtCheckText.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.cmbUMID.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.cmbStageID.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.chkIsLocked.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.txtStepName2.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.txtStepName1.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.txtStepID.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'DockManager1
+        '
+        Me.DockManager1.DockingOptions.ShowCloseButton = False
+        Me.DockManager1.DockingOptions.ShowMaximizeButton = False
+        Me.DockManager1.Form = Me
+        Me.DockManager1.RootPanels.AddRange(New DevExpress.XtraBars.Docking.DockPanel() {Me.DockPanel1})
+        Me.DockManager1.TopZIndexControls.AddRange(New String() {"DevExpress.XtraBars.BarDockControl", "DevExpress.XtraBars.StandaloneBarDockControl", "System.Windows.Forms.StatusBar", "System.Windows.Forms.MenuStrip", "System.Windows.Forms.StatusStrip", "DevExpress.XtraBars.Ribbon.RibbonStatusBar", "DevExpress.XtraBars.Ribbon.RibbonControl", "DevExpress.XtraBars.Navigation.OfficeNavigationBar", "DevExpress.XtraBars.Navigation.TileNavPane", "DevExpress.XtraBars.TabFormControl"})
+        '
+        'DockPanel1
+        '
+        Me.DockPanel1.Controls.Add(Me.DockPanel1_Container)
+        Me.DockPanel1.Dock = DevExpress.XtraBars.Docking.DockingStyle.Right
+        Me.DockPanel1.ID = New System.Guid("0d30177e-116c-40f5-88ce-65f6e64017c0")
+        Me.DockPanel1.Location = New System.Drawing.Point(804, 0)
+        Me.DockPanel1.Name = "DockPanel1"
+        Me.DockPanel1.Options.AllowDockAsTabbedDocument = False
+        Me.DockPanel1.Options.AllowDockFill = False
+        Me.DockPanel1.Options.FloatOnDblClick = False
+        Me.DockPanel1.Options.ShowCloseButton = False
+        Me.DockPanel1.Options.ShowMaximizeButton = False
+        Me.DockPanel1.OriginalSize = New System.Drawing.Size(280, 200)
+        Me.DockPanel1.Size = New System.Drawing.Size(280, 639)
+        Me.DockPanel1.Text = "Công cụ Tìm kiếm"
+        '
+        'DockPanel1_Container
+        '
+        Me.DockPanel1_Container.AutoScroll = True
+        Me.DockPanel1_Container.Controls.Add(Me.JS_FindBar1)
+        Me.DockPanel1_Container.Location = New System.Drawing.Point(5, 23)
+        Me.DockPanel1_Container.Name = "DockPanel1_Container"
+        Me.DockPanel1_Container.Size = New System.Drawing.Size(271, 612)
+        Me.DockPanel1_Container.TabIndex = 0
+        '
+        'JS_FindBar1
+        '
+        Me.JS_FindBar1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.JS_FindBar1.IsCustomImp = False
+        Me.JS_FindBar1.Location = New System.Drawing.Point(0, 0)
+        Me.JS_FindBar1.Name = "JS_FindBar1"
+        Me.JS_FindBar1.SelectedVisible = False
+        Me.JS_FindBar1.Size = New System.Drawing.Size(271, 612)
+        Me.JS_FindBar1.TabIndex = 0
+        '
+        'grbList
+        '
+        Me.grbList.AppearanceCaption.Font = New System.Drawing.Font("Tahoma", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.grbList.AppearanceCaption.Options.UseFont = True
+        Me.grbList.CaptionImageOptions.Image = Global.Welvotro.CL.My.Resources.Resources.right_16x16
+        Me.grbList.Controls.Add(Me.dgcList)
+        Me.grbList.Controls.Add(Me.JS_ActionBar1)
+        Me.grbList.Controls.Add(Me.JS_PanelControl1)
+        ButtonImageOptions1.Image = Global.Welvotro.CL.My.Resources.Resources.left_16x16
+        ButtonImageOptions2.Image = Global.Welvotro.CL.My.Resources.Resources.up2_16x16
+        Me.grbList.CustomHeaderButtons.AddRange(New DevExpress.XtraEditors.ButtonPanel.IBaseButton() {New DevExpress.XtraEditors.ButtonsPanelControl.GroupBoxButton("Tình trạng", False, ButtonImageOptions1, DevExpress.XtraBars.Docking2010.ButtonStyle.PushButton, "Tình trạng chứng từ", -1, True, Nothing, True, False, True, "Status", -1), New DevExpress.XtraEditors.ButtonsPanelControl.GroupBoxButton("Tasks and Logs", False, ButtonImageOptions2, DevExpress.XtraBars.Docking2010.ButtonStyle.PushButton, "Tasks and Logs", -1, True, Nothing, True, False, True, "Task", -1)})
+        Me.grbList.CustomHeaderButtonsLocation = DevExpress.Utils.GroupElementLocation.AfterText
+        Me.grbList.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.grbList.IsCanEdit = False
+        Me.grbList.Location = New System.Drawing.Point(0, 0)
+        Me.grbList.Name = "grbList"
+        Me.grbList.Size = New System.Drawing.Size(804, 639)
+        Me.grbList.TabIndex = 0
+        Me.grbList.Text = "CÔNG VIỆC THỰC HIỆN"
+        Me.grbList.Text1 = Nothing
+        Me.grbList.Text2 = Nothing
+        Me.grbList.Value = CType(0, Byte)
+        '
+        'dgcList
+        '
+        Me.dgcList.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.dgcList.Location = New System.Drawing.Point(2, 177)
+        Me.dgcList.MainView = Me.dgvList
+        Me.dgcList.Name = "dgcList"
+        Me.dgcList.Size = New System.Drawing.Size(800, 460)
+        Me.dgcList.TabIndex = 2
+        Me.dgcList.ViewCollection.AddRange(New DevExpress.XtraGrid.Views.Base.BaseView() {Me.dgvList})
+        '
+        'dgvList
+        '
+        Me.dgvList.CheckSelection = Nothing
+        Me.dgvList.ColumnCheck = CType(resources.GetObject("dgvList.ColumnCheck"), System.Collections.ObjectModel.Collection(Of String))
+        Me.dgvList.DeliLocked = CType(0, Byte)
+        Me.dgvList.GridControl = Me.dgcList
+        Me.dgvList.GridID = Nothing
+        Me.dgvList.IsCopyRight = False
+        Me.dgvList.IsCustomSelection = False
+        Me.dgvList.IsEnterFocus = False
+        Me.dgvList.IsRowHeader = True
+        Me.dgvList.MenuID = ""
+        Me.dgvList.MouseMoving = False
+        Me.dgvList.Name = "dgvList"
+        Me.dgvList.SetFocusCol = 0
+        '
+        'JS_ActionBar1
+        '
+        Me.JS_ActionBar1.AddEnable = True
+        Me.JS_ActionBar1.AddImage = CType(resources.GetObject("JS_ActionBar1.AddImage"), System.Drawing.Image)
+        Me.JS_ActionBar1.AddText1 = "Thêm"
+        Me.JS_ActionBar1.AddText2 = "Add"
+        Me.JS_ActionBar1.AddVisible = True
+        Me.JS_ActionBar1.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.JS_ActionBar1.Appearance.Options.UseFont = True
+        Me.JS_ActionBar1.CloseEnable = True
+        Me.JS_ActionBar1.CloseImage = CType(resources.GetObject("JS_ActionBar1.CloseImage"), System.Drawing.Image)
+        Me.JS_ActionBar1.CloseText1 = "Đóng"
+        Me.JS_ActionBar1.CloseText2 = "Close"
+        Me.JS_ActionBar1.CloseVisible = True
+        Me.JS_ActionBar1.DelEnable = True
+        Me.JS_ActionBar1.DelImage = CType(resources.GetObject("JS_ActionBar1.DelImage"), System.Drawing.Image)
+        Me.JS_ActionBar1.DelText1 = "Xóa"
+        Me.JS_ActionBar1.DelText2 = "Del"
+        Me.JS_ActionBar1.DelVisible = True
+        Me.JS_ActionBar1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.JS_ActionBar1.EditEnable = True
+        Me.JS_ActionBar1.EditImage = CType(resources.GetObject("JS_ActionBar1.EditImage"), System.Drawing.Image)
+        Me.JS_ActionBar1.EditText1 = "Sửa"
+        Me.JS_ActionBar1.EditText2 = "Edit"
+        Me.JS_ActionBar1.EditVisible = True
+        Me.JS_ActionBar1.IsAllow = False
+        Me.JS_ActionBar1.IsLockControl = True
+        Me.JS_ActionBar1.IsShowAlert = True
+        Me.JS_ActionBar1.Location = New System.Drawing.Point(2, 139)
+        Me.JS_ActionBar1.Name = "JS_ActionBar1"
+        Me.JS_ActionBar1.NaviEnable = True
+        Me.JS_ActionBar1.NaviVisible = True
+        Me.JS_ActionBar1.PrintEnable = True
+        Me.JS_ActionBar1.PrintImage = CType(resources.GetObject("JS_ActionBar1.PrintImage"), System.Drawing.Image)
+        Me.JS_ActionBar1.PrintText1 = "Xem/In"
+        Me.JS_ActionBar1.PrintText2 = "Print"
+        Me.JS_ActionBar1.PrintVisible = True
+        Me.JS_ActionBar1.SaveEnable = True
+        Me.JS_ActionBar1.SaveImage = CType(resources.GetObject("JS_ActionBar1.SaveImage"), System.Drawing.Image)
+        Me.JS_ActionBar1.SaveText1 = "Lưu"
+        Me.JS_ActionBar1.SaveText2 = "Save"
+        Me.JS_ActionBar1.SaveVisible = True
+        Me.JS_ActionBar1.Size = New System.Drawing.Size(800, 38)
+        Me.JS_ActionBar1.TabIndex = 1
+        Me.JS_ActionBar1.UndoEnable = True
+        Me.JS_ActionBar1.UndoImage = CType(resources.GetObject("JS_ActionBar1.UndoImage"), System.Drawing.Image)
+        Me.JS_ActionBar1.UndoText1 = "Khôi phục"
+        Me.JS_ActionBar1.UndoText2 = "UnSave"
+        Me.JS_ActionBar1.UndoVisible = True
+        '
+        'JS_PanelControl1
+        '
+        Me.JS_PanelControl1.Controls.Add(Me.txtCheckText)
+        Me.JS_PanelControl1.Controls.Add(Me.JS_Label1)
+        Me.JS_PanelControl1.Controls.Add(Me.JS_Label4)
+        Me.JS_PanelControl1.Controls.Add(Me.cmbUMID)
+        Me.JS_PanelControl1.Controls.Add(Me.btnID)
+        Me.JS_PanelControl1.Controls.Add(Me.cmbStageID)
+        Me.JS_PanelControl1.Controls.Add(Me.LabelControl1)
+        Me.JS_PanelControl1.Controls.Add(Me.chkIsLocked)
+        Me.JS_PanelControl1.Controls.Add(Me.txtStepName2)
+        Me.JS_PanelControl1.Controls.Add(Me.txtStepName1)
+        Me.JS_PanelControl1.Controls.Add(Me.lbBankName)
+        Me.JS_PanelControl1.Controls.Add(Me.txtStepID)
+        Me.JS_PanelControl1.Controls.Add(Me.JS_Label66)
+        Me.JS_PanelControl1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.JS_PanelControl1.IsCanEdit = False
+        Me.JS_PanelControl1.Location = New System.Drawing.Point(2, 30)
+        Me.JS_PanelControl1.Margin = New System.Windows.Forms.Padding(3, 3, 3, 11)
+        Me.JS_PanelControl1.Name = "JS_PanelControl1"
+        Me.JS_PanelControl1.Size = New System.Drawing.Size(800, 109)
+        Me.JS_PanelControl1.TabIndex = 0
+        Me.JS_PanelControl1.Value = CType(0, Byte)
+        '
+        'txtCheckText
+        '
+        Me.txtCheckText.EditValue = ""
+        Me.txtCheckText.EnterMoveNextControl = True
+        Me.txtCheckText.IsASCII = True
+        Me.txtCheckText.IsCanEdit = True
+        Me.txtCheckText.Location = New System.Drawing.Point(332, 79)
+        Me.txtCheckText.Name = "txtCheckText"
+        Me.txtCheckText.Properties.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
+        Me.txtCheckText.Properties.MaxLength = 20
+        Me.txtCheckText.Size = New System.Drawing.Size(170, 20)
+        Me.txtCheckText.TabIndex = 11
+        '
+        'JS_Label1
+        '
+        Me.JS_Label1.Location = New System.Drawing.Point(226, 82)
+        Me.JS_Label1.Name = "JS_Label1"
+        Me.JS_Label1.Size = New System.Drawing.Size(98, 14)
+        Me.JS_Label1.TabIndex = 10
+        Me.JS_Label1.Text = "Mã hàng kiểm tra:"
+        Me.JS_Label1.Text1 = Nothing
+        Me.JS_Label1.Text2 = Nothing
+        '
+        'JS_Label4
+        '
+        Me.JS_Label4.Location = New System.Drawing.Point(250, 13)
+        Me.JS_Label4.Name = "JS_Label4"
+        Me.JS_Label4.Size = New System.Drawing.Size(28, 14)
+        Me.JS_Label4.TabIndex = 3
+        Me.JS_Label4.Text = "ĐVT:"
+        Me.JS_Label4.Text1 = Nothing
+        Me.JS_Label4.Text2 = Nothing
+        '
+        'cmbUMID
+        '
+        Me.cmbUMID.ComboID = ""
+        Me.cmbUMID.DataSource = Nothing
+        Me.cmbUMID.EditValue = ""
+        Me.cmbUMID.EnterMoveNextControl = True
+        Me.cmbUMID.IsCanEdit = True
+        Me.cmbUMID.IsMenuHide = False
+        Me.cmbUMID.Location = New System.Drawing.Point(284, 10)
+        Me.cmbUMID.MenuID = ""
+        Me.cmbUMID.Name = "cmbUMID"
+        Me.cmbUMID.Properties.AllowDropDownWhenReadOnly = DevExpress.Utils.DefaultBoolean.[True]
+        Me.cmbUMID.Properties.AllowNullInput = DevExpress.Utils.DefaultBoolean.[True]
+        Me.cmbUMID.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
+        Me.cmbUMID.Properties.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
+        Me.cmbUMID.Properties.MaxLength = 10
+        Me.cmbUMID.Properties.NullText = ""
+        Me.cmbUMID.Size = New System.Drawing.Size(64, 20)
+        Me.cmbUMID.TabIndex = 4
+        Me.cmbUMID.ToolTip = "Đvt để thiết lập/đo năng lực sản xuất."
+        '
+        'btnID
+        '
+        Me.btnID.DropDownArrowStyle = DevExpress.XtraEditors.DropDownArrowStyle.Show
+        Me.btnID.ImageOptions.Image = CType(resources.GetObject("btnID.ImageOptions.Image"), System.Drawing.Image)
+        Me.btnID.ImageOptions.Location = DevExpress.XtraEditors.ImageLocation.MiddleCenter
+        Me.btnID.IsCanEdit = False
+        Me.btnID.Location = New System.Drawing.Point(226, 10)
+        Me.btnID.MenuStrip = Nothing
+        Me.btnID.Name = "btnID"
+        Me.btnID.Size = New System.Drawing.Size(20, 20)
+        Me.btnID.TabIndex = 2
+        Me.btnID.TabStop = False
+        Me.btnID.Text1 = Nothing
+        Me.btnID.Text2 = Nothing
+        '
+        'cmbStageID
+        '
+        Me.cmbStageID.ComboID = ""
+        Me.cmbStageID.DataSource = Nothing
+        Me.cmbStageID.EditValue = ""
+        Me.cmbStageID.EnterMoveNextControl = True
+        Me.cmbStageID.IsCanEdit = True
+        Me.cmbStageID.IsMenuHide = False
+        Me.cmbStageID.Location = New System.Drawing.Point(102, 79)
+        Me.cmbStageID.MenuID = ""
+        Me.cmbStageID.Name = "cmbStageID"
+        Me.cmbStageID.Properties.AllowDropDownWhenReadOnly = DevExpress.Utils.DefaultBoolean.[True]
+        Me.cmbStageID.Properties.AllowNullInput = DevExpress.Utils.DefaultBoolean.[True]
+        Me.cmbStageID.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
+        Me.cmbStageID.Properties.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
+        Me.cmbStageID.Properties.MaxLength = 10
+        Me.cmbStageID.Properties.NullText = ""
+        Me.cmbStageID.Size = New System.Drawing.Size(120, 20)
+        Me.cmbStageID.TabIndex = 9
+        '
+        'LabelControl1
+        '
+        Me.LabelControl1.Location = New System.Drawing.Point(15, 82)
+        Me.LabelControl1.Name = "LabelControl1"
+        Me.LabelControl1.Size = New System.Drawing.Size(81, 14)
+        Me.LabelControl1.TabIndex = 8
+        Me.LabelControl1.Text = "Công đoạn SX:"
+        Me.LabelControl1.Text1 = Nothing
+        Me.LabelControl1.Text2 = Nothing
+        '
+        'chkIsLocked
+        '
+        Me.chkIsLocked.EnterMoveNextControl = True
+        Me.chkIsLocked.IsCanEdit = True
+        Me.chkIsLocked.Location = New System.Drawing.Point(453, 9)
+        Me.chkIsLocked.Name = "chkIsLocked"
+        Me.chkIsLocked.Properties.AutoHeight = False
+        Me.chkIsLocked.Properties.AutoWidth = True
+        Me.chkIsLocked.Properties.Caption = "Khóa"
+        Me.chkIsLocked.Size = New System.Drawing.Size(49, 22)
+        Me.chkIsLocked.TabIndex = 11
+        Me.chkIsLocked.Text1 = Nothing
+        Me.chkIsLocked.Text2 = Nothing
+        Me.chkIsLocked.Value = 0
+        '
+        'txtStepName2
+        '
+        Me.txtStepName2.EditValue = ""
+        Me.txtStepName2.EnterMoveNextControl = True
+        Me.txtStepName2.IsASCII = False
+        Me.txtStepName2.IsCanEdit = True
+        Me.txtStepName2.Location = New System.Drawing.Point(102, 56)
+        Me.txtStepName2.Name = "txtStepName2"
+        Me.txtStepName2.Properties.MaxLength = 250
+        Me.txtStepName2.Size = New System.Drawing.Size(400, 20)
+        Me.txtStepName2.TabIndex = 7
+        '
+        'txtStepName1
+        '
+        Me.txtStepName1.EditValue = ""
+        Me.txtStepName1.EnterMoveNextControl = True
+        Me.txtStepName1.IsASCII = False
+        Me.txtStepName1.IsCanEdit = True
+        Me.txtStepName1.Location = New System.Drawing.Point(102, 33)
+        Me.txtStepName1.Name = "txtStepName1"
+        Me.txtStepName1.Properties.MaxLength = 250
+        Me.txtStepName1.Size = New System.Drawing.Size(400, 20)
+        Me.txtStepName1.TabIndex = 6
+        '
+        'lbBankName
+        '
+        Me.lbBankName.Location = New System.Drawing.Point(15, 36)
+        Me.lbBankName.Name = "lbBankName"
+        Me.lbBankName.Size = New System.Drawing.Size(83, 14)
+        Me.lbBankName.TabIndex = 5
+        Me.lbBankName.Text = "Tên Công việc:"
+        Me.lbBankName.Text1 = Nothing
+        Me.lbBankName.Text2 = Nothing
+        '
+        'txtStepID
+        '
+        Me.txtStepID.EditValue = ""
+        Me.txtStepID.EnterMoveNextControl = True
+        Me.txtStepID.IsASCII = True
+        Me.txtStepID.IsCanEdit = True
+        Me.txtStepID.Location = New System.Drawing.Point(102, 10)
+        Me.txtStepID.Name = "txtStepID"
+        Me.txtStepID.Properties.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
+        Me.txtStepID.Properties.MaxLength = 20
+        Me.txtStepID.Size = New System.Drawing.Size(120, 20)
+        Me.txtStepID.TabIndex = 1
+        '
+        'JS_Label66
+        '
+        Me.JS_Label66.Location = New System.Drawing.Point(15, 13)
+        Me.JS_Label66.Name = "JS_Label66"
+        Me.JS_Label66.Size = New System.Drawing.Size(76, 14)
+        Me.JS_Label66.TabIndex = 0
+        Me.JS_Label66.Text = "Mã Công việc:"
+        Me.JS_Label66.Text1 = Nothing
+        Me.JS_Label66.Text2 = Nothing
+        '
+        'CL_frmPMStep
+        '
+        Me.Appearance.Options.UseFont = True
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(7.0!, 14.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(1084, 639)
+        Me.Controls.Add(Me.grbList)
+        Me.Controls.Add(Me.DockPanel1)
+        Me.Name = "CL_frmPMStep"
+        Me.Padding = New System.Windows.Forms.Padding(0)
+        Me.Text = "Công việc thực hiện"
+        CType(Me.DockManager1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.DockPanel1.ResumeLayout(False)
+        Me.DockPanel1_Container.ResumeLayout(False)
+        CType(Me.grbList, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.grbList.ResumeLayout(False)
+        CType(Me.dgcList, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.dgvList, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.JS_PanelControl1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.JS_PanelControl1.ResumeLayout(False)
+        Me.JS_PanelControl1.PerformLayout()
+        CType(Me.txtCheckText.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.cmbUMID.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.cmbStageID.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.chkIsLocked.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.txtStepName2.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.txtStepName1.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.txtStepID.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents DockManager1 As DevExpress.XtraBars.Docking.DockManager
+    Friend WithEvents DockPanel1 As DevExpress.XtraBars.Docking.DockPanel
+    Friend WithEvents DockPanel1_Container As DevExpress.XtraBars.Docking.ControlContainer
+    Friend WithEvents grbList As JS_GroupControl
+    Friend WithEvents JS_FindBar1 As JS_FindBar
+    Friend WithEvents dgcList As JS_GridControl
+    Friend WithEvents dgvList As JS_GridView
+    Friend WithEvents JS_ActionBar1 As JS_ActionBar
+    Friend WithEvents JS_PanelControl1 As JS_PanelControl
+    Friend WithEvents btnID As JS_Button
+    Friend WithEvents cmbStageID As JS_Combo
+    Friend WithEvents LabelControl1 As JS_Label
+    Friend WithEvents chkIsLocked As JS_CheckBox
+    Friend WithEvents txtStepName2 As JS_TextBox
+    Friend WithEvents txtStepName1 As JS_TextBox
+    Friend WithEvents lbBankName As JS_Label
+    Friend WithEvents txtStepID As JS_TextBox
+    Friend WithEvents JS_Label66 As JS_Label
+    Friend WithEvents JS_Label4 As JS_Label
+    Friend WithEvents cmbUMID As JS_Combo
+    Friend WithEvents txtCheckText As JS_TextBox
+    Friend WithEvents JS_Label1 As JS_Label
+End Class

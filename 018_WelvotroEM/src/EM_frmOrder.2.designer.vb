@@ -1,0 +1,53 @@
+Partial Class EM_frmOrder
+    Inherits Welvotro.Libs.JS_Form
+
+    Friend WithEvents DockManager1 As DevExpress.XtraBars.Docking.DockManager
+    Friend WithEvents DockPanel1 As DevExpress.XtraBars.Docking.DockPanel
+    Friend WithEvents DockPanel1_Container As DevExpress.XtraBars.Docking.ControlContainer
+    Friend WithEvents grbList As Welvotro.Libs.JS_GroupControl
+    Friend WithEvents JS_FindBar1 As Welvotro.Libs.JS_FindBar
+    Friend WithEvents JS_ActionBar1 As Welvotro.Libs.JS_ActionBar
+    Friend WithEvents tabList As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents pageList As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents dgcList As Welvotro.Libs.JS_GridControl
+    Friend WithEvents dgvList As Welvotro.Libs.JS_GridView
+    Friend WithEvents pageDoc As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents tabDetail As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents pageItem As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents dgcItem As Welvotro.Libs.JS_GridControl
+    Friend WithEvents dgvItem As Welvotro.Libs.JS_GridView
+    Friend WithEvents flpTools As DevExpress.Utils.FlyoutPanel
+    Friend WithEvents grbTool As Welvotro.Libs.JS_GroupControl
+    Friend WithEvents btnMulti As Welvotro.Libs.JS_Button
+    Friend WithEvents grbBarcode As Welvotro.Libs.JS_GroupControl
+    Friend WithEvents btnWork As Welvotro.Libs.JS_Button
+    Friend WithEvents pageDetail As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents dgcDetail As Welvotro.Libs.JS_GridControl
+    Friend WithEvents dgvDetail As Welvotro.Libs.JS_GridView
+    Friend WithEvents tabCommon As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents pageGeneral As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents txtWorkID As Welvotro.Libs.JS_TextButton
+    Friend WithEvents btnEP As Welvotro.Libs.JS_Button
+    Friend WithEvents txtiWork As Welvotro.Libs.JS_TextBox
+    Friend WithEvents cmbiWork As Welvotro.Libs.JS_Combo
+    Friend WithEvents JS_Label1 As Welvotro.Libs.JS_Label
+    Friend WithEvents LabelControl10 As Welvotro.Libs.JS_Label
+    Friend WithEvents LabelControl6 As Welvotro.Libs.JS_Label
+    Friend WithEvents LabelControl5 As Welvotro.Libs.JS_Label
+    Friend WithEvents LabelControl1 As Welvotro.Libs.JS_Label
+    Friend WithEvents prgEO As DevExpress.XtraEditors.ProgressBarControl
+    Friend WithEvents txtiAppName As Welvotro.Libs.JS_TextBox
+    Friend WithEvents LabelControl3 As Welvotro.Libs.JS_Label
+    Friend WithEvents btnAutoID As Welvotro.Libs.JS_Button
+    Friend WithEvents txtMRowID As Welvotro.Libs.JS_TextBox
+    Friend WithEvents cldOrderDate As Welvotro.Libs.JS_DateEdit
+    Friend WithEvents LabelControl9 As Welvotro.Libs.JS_Label
+    Friend WithEvents txtiClosedName As Welvotro.Libs.JS_TextBox
+    Friend WithEvents cmbiClosed As Welvotro.Libs.JS_Combo
+    Friend WithEvents LabelControl8 As Welvotro.Libs.JS_Label
+    Friend WithEvents LabelControl7 As Welvotro.Libs.JS_Label
+    Friend WithEvents cmbiApp As Welvotro.Libs.JS_Combo
+    Friend WithEvents cmbBranchID As Welvotro.Libs.JS_Combo
+    Friend WithEvents LabelControl4 As Welvotro.Libs.JS_Label
+    Friend WithEvents txtMemo1 As Welvotro.Libs.JS_TextBox
+End Class

@@ -1,0 +1,332 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class FA_frmAssetPause
+    Inherits Welvotro.Libs.JS_Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(FA_frmAssetPause))
+        Me.dgcList = New Welvotro.Libs.JS_GridControl()
+        Me.dgvList = New Welvotro.Libs.JS_GridView()
+        Me.JS_ActionBar1 = New Welvotro.Libs.JS_ActionBar()
+        Me.txtAssetID = New Welvotro.Libs.JS_TextBox()
+        Me.LabelControl12 = New Welvotro.Libs.JS_Label()
+        Me.LabelControl8 = New Welvotro.Libs.JS_Label()
+        Me.txtAssetName1 = New Welvotro.Libs.JS_TextBox()
+        Me.JS_PanelControl2 = New Welvotro.Libs.JS_PanelControl()
+        Me.cmbPeriodID1 = New Welvotro.Libs.JS_Combo()
+        Me.txtRemark2 = New Welvotro.Libs.JS_TextBox()
+        Me.txtRemark1 = New Welvotro.Libs.JS_TextBox()
+        Me.LabelControl7 = New Welvotro.Libs.JS_Label()
+        Me.cmbPeriodID2 = New Welvotro.Libs.JS_Combo()
+        Me.LabelControl1 = New Welvotro.Libs.JS_Label()
+        Me.txtRowID = New Welvotro.Libs.JS_TextBox()
+        CType(Me.dgcList, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.dgvList, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.txtAssetID.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.txtAssetName1.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.JS_PanelControl2, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.JS_PanelControl2.SuspendLayout()
+        CType(Me.cmbPeriodID1.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.txtRemark2.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.txtRemark1.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.cmbPeriodID2.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.txtRowID.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'dgcList
+        '
+        Me.dgcList.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.dgcList.Location = New System.Drawing.Point(3, 155)
+        Me.dgcList.MainView = Me.dgvList
+        Me.dgcList.Name = "dgcList"
+        Me.dgcList.Size = New System.Drawing.Size(778, 403)
+        Me.dgcList.TabIndex = 2
+        Me.dgcList.ViewCollection.AddRange(New DevExpress.XtraGrid.Views.Base.BaseView() {Me.dgvList})
+        '
+        'dgvList
+        '
+        Me.dgvList.CheckSelection = Nothing
+        Me.dgvList.ColumnCheck = CType(resources.GetObject("dgvList.ColumnCheck"), System.Collections.ObjectModel.Collection(Of String))
+        Me.dgvList.GridControl = Me.dgcList
+        Me.dgvList.GridID = Nothing
+        Me.dgvList.IsCopyRight = False
+        Me.dgvList.IsCustomSelection = False
+        Me.dgvList.IsEnterFocus = False
+        Me.dgvList.IsRowHeader = True
+        Me.dgvList.MenuID = ""
+        Me.dgvList.MouseMoving = False
+        Me.dgvList.Name = "dgvList"
+        Me.dgvList.SetFocusCol = 0
+        '
+        'JS_ActionBar1
+        '
+        Me.JS_ActionBar1.AddEnable = True
+        Me.JS_ActionBar1.AddImage = CType(resources.GetObject("JS_ActionBar1.AddImage"), System.Drawing.Image)
+        Me.JS_ActionBar1.AddText1 = "Thêm"
+        Me.JS_ActionBar1.AddText2 = "Add"
+        Me.JS_ActionBar1.AddVisible = True
+        Me.JS_ActionBar1.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.JS_ActionBar1.Appearance.Options.UseFont = True
+        Me.JS_ActionBar1.CloseEnable = True
+        Me.JS_ActionBar1.CloseImage = CType(resources.GetObject("JS_ActionBar1.CloseImage"), System.Drawing.Image)
+        Me.JS_ActionBar1.CloseText1 = "Đóng"
+        Me.JS_ActionBar1.CloseText2 = "Close"
+        Me.JS_ActionBar1.CloseVisible = True
+        Me.JS_ActionBar1.DelEnable = True
+        Me.JS_ActionBar1.DelImage = CType(resources.GetObject("JS_ActionBar1.DelImage"), System.Drawing.Image)
+        Me.JS_ActionBar1.DelText1 = "Xóa"
+        Me.JS_ActionBar1.DelText2 = "Del"
+        Me.JS_ActionBar1.DelVisible = True
+        Me.JS_ActionBar1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.JS_ActionBar1.EditEnable = True
+        Me.JS_ActionBar1.EditImage = CType(resources.GetObject("JS_ActionBar1.EditImage"), System.Drawing.Image)
+        Me.JS_ActionBar1.EditText1 = "Sửa"
+        Me.JS_ActionBar1.EditText2 = "Edit"
+        Me.JS_ActionBar1.EditVisible = True
+        Me.JS_ActionBar1.IsAllow = False
+        Me.JS_ActionBar1.IsLockControl = True
+        Me.JS_ActionBar1.IsShowAlert = True
+        Me.JS_ActionBar1.Location = New System.Drawing.Point(3, 117)
+        Me.JS_ActionBar1.Name = "JS_ActionBar1"
+        Me.JS_ActionBar1.NaviEnable = True
+        Me.JS_ActionBar1.NaviVisible = True
+        Me.JS_ActionBar1.PrintEnable = True
+        Me.JS_ActionBar1.PrintImage = CType(resources.GetObject("JS_ActionBar1.PrintImage"), System.Drawing.Image)
+        Me.JS_ActionBar1.PrintText1 = "Xem/In"
+        Me.JS_ActionBar1.PrintText2 = "Print"
+        Me.JS_ActionBar1.PrintVisible = True
+        Me.JS_ActionBar1.SaveEnable = True
+        Me.JS_ActionBar1.SaveImage = CType(resources.GetObject("JS_ActionBar1.SaveImage"), System.Drawing.Image)
+        Me.JS_ActionBar1.SaveText1 = "Lưu"
+        Me.JS_ActionBar1.SaveText2 = "Save"
+        Me.JS_ActionBar1.SaveVisible = True
+        Me.JS_ActionBar1.Size = New System.Drawing.Size(778, 38)
+        Me.JS_ActionBar1.TabIndex = 1
+        Me.JS_ActionBar1.UndoEnable = True
+        Me.JS_ActionBar1.UndoImage = CType(resources.GetObject("JS_ActionBar1.UndoImage"), System.Drawing.Image)
+        Me.JS_ActionBar1.UndoText1 = "Khôi phục"
+        Me.JS_ActionBar1.UndoText2 = "UnSave"
+        Me.JS_ActionBar1.UndoVisible = True
+        '
+        'txtAssetID
+        '
+        Me.txtAssetID.EditValue = ""
+        Me.txtAssetID.Enabled = False
+        Me.txtAssetID.EnterMoveNextControl = True
+        Me.txtAssetID.IsASCII = True
+        Me.txtAssetID.IsCanEdit = False
+        Me.txtAssetID.Location = New System.Drawing.Point(108, 12)
+        Me.txtAssetID.Name = "txtAssetID"
+        Me.txtAssetID.Properties.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
+        Me.txtAssetID.Properties.MaxLength = 15
+        Me.txtAssetID.Size = New System.Drawing.Size(100, 20)
+        Me.txtAssetID.TabIndex = 1
+        '
+        'LabelControl12
+        '
+        Me.LabelControl12.Location = New System.Drawing.Point(13, 15)
+        Me.LabelControl12.Name = "LabelControl12"
+        Me.LabelControl12.Size = New System.Drawing.Size(91, 14)
+        Me.LabelControl12.TabIndex = 0
+        Me.LabelControl12.Text = "Mã (thẻ )tài sản:"
+        Me.LabelControl12.Text1 = Nothing
+        Me.LabelControl12.Text2 = Nothing
+        '
+        'LabelControl8
+        '
+        Me.LabelControl8.Location = New System.Drawing.Point(13, 38)
+        Me.LabelControl8.Name = "LabelControl8"
+        Me.LabelControl8.Size = New System.Drawing.Size(224, 14)
+        Me.LabelControl8.TabIndex = 3
+        Me.LabelControl8.Text = "Thời gian tạm ngưng KH: Từ kỳ kế toán:"
+        Me.LabelControl8.Text1 = Nothing
+        Me.LabelControl8.Text2 = Nothing
+        '
+        'txtAssetName1
+        '
+        Me.txtAssetName1.EditValue = ""
+        Me.txtAssetName1.Enabled = False
+        Me.txtAssetName1.EnterMoveNextControl = True
+        Me.txtAssetName1.IsASCII = False
+        Me.txtAssetName1.IsCanEdit = False
+        Me.txtAssetName1.Location = New System.Drawing.Point(216, 12)
+        Me.txtAssetName1.Name = "txtAssetName1"
+        Me.txtAssetName1.Properties.MaxLength = 250
+        Me.txtAssetName1.Size = New System.Drawing.Size(321, 20)
+        Me.txtAssetName1.TabIndex = 2
+        '
+        'JS_PanelControl2
+        '
+        Me.JS_PanelControl2.Controls.Add(Me.txtRowID)
+        Me.JS_PanelControl2.Controls.Add(Me.cmbPeriodID1)
+        Me.JS_PanelControl2.Controls.Add(Me.txtRemark2)
+        Me.JS_PanelControl2.Controls.Add(Me.txtRemark1)
+        Me.JS_PanelControl2.Controls.Add(Me.LabelControl7)
+        Me.JS_PanelControl2.Controls.Add(Me.cmbPeriodID2)
+        Me.JS_PanelControl2.Controls.Add(Me.LabelControl1)
+        Me.JS_PanelControl2.Controls.Add(Me.txtAssetName1)
+        Me.JS_PanelControl2.Controls.Add(Me.txtAssetID)
+        Me.JS_PanelControl2.Controls.Add(Me.LabelControl8)
+        Me.JS_PanelControl2.Controls.Add(Me.LabelControl12)
+        Me.JS_PanelControl2.Dock = System.Windows.Forms.DockStyle.Top
+        Me.JS_PanelControl2.IsCanEdit = False
+        Me.JS_PanelControl2.Location = New System.Drawing.Point(3, 3)
+        Me.JS_PanelControl2.Name = "JS_PanelControl2"
+        Me.JS_PanelControl2.Size = New System.Drawing.Size(778, 114)
+        Me.JS_PanelControl2.TabIndex = 0
+        Me.JS_PanelControl2.Value = CType(0, Byte)
+        '
+        'cmbPeriodID1
+        '
+        Me.cmbPeriodID1.ComboID = ""
+        Me.cmbPeriodID1.DataSource = Nothing
+        Me.cmbPeriodID1.EditValue = ""
+        Me.cmbPeriodID1.EnterMoveNextControl = True
+        Me.cmbPeriodID1.IsCanEdit = True
+        Me.cmbPeriodID1.IsMenuHide = False
+        Me.cmbPeriodID1.Location = New System.Drawing.Point(243, 35)
+        Me.cmbPeriodID1.MenuID = ""
+        Me.cmbPeriodID1.Name = "cmbPeriodID1"
+        Me.cmbPeriodID1.Properties.AllowDropDownWhenReadOnly = DevExpress.Utils.DefaultBoolean.[True]
+        Me.cmbPeriodID1.Properties.AllowNullInput = DevExpress.Utils.DefaultBoolean.[True]
+        Me.cmbPeriodID1.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
+        Me.cmbPeriodID1.Properties.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
+        Me.cmbPeriodID1.Size = New System.Drawing.Size(100, 20)
+        Me.cmbPeriodID1.TabIndex = 4
+        '
+        'txtRemark2
+        '
+        Me.txtRemark2.EditValue = ""
+        Me.txtRemark2.EnterMoveNextControl = True
+        Me.txtRemark2.IsASCII = False
+        Me.txtRemark2.IsCanEdit = True
+        Me.txtRemark2.Location = New System.Drawing.Point(108, 81)
+        Me.txtRemark2.Name = "txtRemark2"
+        Me.txtRemark2.Properties.MaxLength = 250
+        Me.txtRemark2.Size = New System.Drawing.Size(429, 20)
+        Me.txtRemark2.TabIndex = 10
+        '
+        'txtRemark1
+        '
+        Me.txtRemark1.EditValue = ""
+        Me.txtRemark1.EnterMoveNextControl = True
+        Me.txtRemark1.IsASCII = False
+        Me.txtRemark1.IsCanEdit = True
+        Me.txtRemark1.Location = New System.Drawing.Point(108, 58)
+        Me.txtRemark1.Name = "txtRemark1"
+        Me.txtRemark1.Properties.MaxLength = 250
+        Me.txtRemark1.Size = New System.Drawing.Size(429, 20)
+        Me.txtRemark1.TabIndex = 8
+        '
+        'LabelControl7
+        '
+        Me.LabelControl7.Location = New System.Drawing.Point(13, 61)
+        Me.LabelControl7.Name = "LabelControl7"
+        Me.LabelControl7.Size = New System.Drawing.Size(45, 14)
+        Me.LabelControl7.TabIndex = 7
+        Me.LabelControl7.Text = "Ghi chú:"
+        Me.LabelControl7.Text1 = Nothing
+        Me.LabelControl7.Text2 = Nothing
+        '
+        'cmbPeriodID2
+        '
+        Me.cmbPeriodID2.ComboID = ""
+        Me.cmbPeriodID2.DataSource = Nothing
+        Me.cmbPeriodID2.EditValue = ""
+        Me.cmbPeriodID2.EnterMoveNextControl = True
+        Me.cmbPeriodID2.IsCanEdit = True
+        Me.cmbPeriodID2.IsMenuHide = False
+        Me.cmbPeriodID2.Location = New System.Drawing.Point(437, 35)
+        Me.cmbPeriodID2.MenuID = ""
+        Me.cmbPeriodID2.Name = "cmbPeriodID2"
+        Me.cmbPeriodID2.Properties.AllowDropDownWhenReadOnly = DevExpress.Utils.DefaultBoolean.[True]
+        Me.cmbPeriodID2.Properties.AllowNullInput = DevExpress.Utils.DefaultBoolean.[True]
+        Me.cmbPeriodID2.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
+        Me.cmbPeriodID2.Properties.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
+        Me.cmbPeriodID2.Size = New System.Drawing.Size(100, 20)
+        Me.cmbPeriodID2.TabIndex = 6
+        '
+        'LabelControl1
+        '
+        Me.LabelControl1.Location = New System.Drawing.Point(345, 38)
+        Me.LabelControl1.Name = "LabelControl1"
+        Me.LabelControl1.Size = New System.Drawing.Size(88, 14)
+        Me.LabelControl1.TabIndex = 5
+        Me.LabelControl1.Text = "Đến kỳ kế toán:"
+        Me.LabelControl1.Text1 = Nothing
+        Me.LabelControl1.Text2 = Nothing
+        '
+        'txtRowID
+        '
+        Me.txtRowID.EditValue = ""
+        Me.txtRowID.Enabled = False
+        Me.txtRowID.EnterMoveNextControl = True
+        Me.txtRowID.IsASCII = False
+        Me.txtRowID.IsCanEdit = False
+        Me.txtRowID.Location = New System.Drawing.Point(5, 81)
+        Me.txtRowID.Name = "txtRowID"
+        Me.txtRowID.Properties.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
+        Me.txtRowID.Properties.MaxLength = 15
+        Me.txtRowID.Size = New System.Drawing.Size(100, 20)
+        Me.txtRowID.TabIndex = 21
+        '
+        'FA_frmAssetPause
+        '
+        Me.Appearance.Options.UseFont = True
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(7.0!, 14.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(784, 561)
+        Me.Controls.Add(Me.dgcList)
+        Me.Controls.Add(Me.JS_ActionBar1)
+        Me.Controls.Add(Me.JS_PanelControl2)
+        Me.Name = "FA_frmAssetPause"
+        Me.Text = "Tạm ngưng khấu hao"
+        CType(Me.dgcList, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.dgvList, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.txtAssetID.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.txtAssetName1.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.JS_PanelControl2, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.JS_PanelControl2.ResumeLayout(False)
+        Me.JS_PanelControl2.PerformLayout()
+        CType(Me.cmbPeriodID1.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.txtRemark2.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.txtRemark1.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.cmbPeriodID2.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.txtRowID.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents dgcList As Welvotro.Libs.JS_GridControl
+    Friend WithEvents dgvList As Welvotro.Libs.JS_GridView
+    Friend WithEvents JS_ActionBar1 As Welvotro.Libs.JS_ActionBar
+    Friend WithEvents txtAssetName1 As Welvotro.Libs.JS_TextBox
+    Friend WithEvents LabelControl12 As Welvotro.Libs.JS_Label
+    Friend WithEvents LabelControl8 As Welvotro.Libs.JS_Label
+    Friend WithEvents txtAssetID As Welvotro.Libs.JS_TextBox
+    Friend WithEvents JS_PanelControl2 As Welvotro.Libs.JS_PanelControl
+    Friend WithEvents LabelControl1 As Welvotro.Libs.JS_Label
+    Friend WithEvents txtRemark2 As Welvotro.Libs.JS_TextBox
+    Friend WithEvents txtRemark1 As Welvotro.Libs.JS_TextBox
+    Friend WithEvents LabelControl7 As Welvotro.Libs.JS_Label
+    Friend WithEvents cmbPeriodID2 As Welvotro.Libs.JS_Combo
+    Friend WithEvents cmbPeriodID1 As Welvotro.Libs.JS_Combo
+    Friend WithEvents txtRowID As Welvotro.Libs.JS_TextBox
+End Class

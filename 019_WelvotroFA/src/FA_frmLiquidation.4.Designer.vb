@@ -1,0 +1,4 @@
+Partial Class FA_frmLiquidation
+    Inherits Welvotro.Libs.JS_Form
+
+End Class

@@ -1,0 +1,55 @@
+Partial Class GA_frmEntry
+    Inherits Welvotro.Libs.JS_Form
+
+    Friend WithEvents DockManager1 As DevExpress.XtraBars.Docking.DockManager
+    Friend WithEvents DockPanel1 As DevExpress.XtraBars.Docking.DockPanel
+    Friend WithEvents DockPanel1_Container As DevExpress.XtraBars.Docking.ControlContainer
+    Friend WithEvents grbList As Libs.JS_GroupControl
+    Friend WithEvents JS_FindBar1 As Libs.JS_FindBar
+    Friend WithEvents tabList As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents pageList As Libs.JS_XtraTabPage
+    Friend WithEvents dgcList As Libs.JS_GridControl
+    Friend WithEvents dgvList As Libs.JS_GridView
+    Friend WithEvents pageDoc As Libs.JS_XtraTabPage
+    Friend WithEvents tabDetail As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents pageDetail As Libs.JS_XtraTabPage
+    Friend WithEvents flpTools As DevExpress.Utils.FlyoutPanel
+    Friend WithEvents grbTool As Libs.JS_GroupControl
+    Friend WithEvents btnVat As Libs.JS_Button
+    Friend WithEvents btnInter As Libs.JS_Button
+    Friend WithEvents btnHRM As Libs.JS_Button
+    Friend WithEvents btnDebt As Libs.JS_Button
+    Friend WithEvents btnExcel1 As Libs.JS_Button
+    Friend WithEvents dgcDetail As Libs.JS_GridControl
+    Friend WithEvents dgvDetail As Libs.JS_GridView
+    Friend WithEvents pageVat As Libs.JS_XtraTabPage
+    Friend WithEvents dgcVat As Libs.JS_GridControl
+    Friend WithEvents dgvVat As Libs.JS_GridView
+    Friend WithEvents tabCommon As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents pageGeneral As Libs.JS_XtraTabPage
+    Friend WithEvents chkIsCleared As Libs.JS_CheckBox
+    Friend WithEvents txtSysID As Libs.JS_TextBox
+    Friend WithEvents btnAutoID As Libs.JS_Button
+    Friend WithEvents txtMRowID As Libs.JS_TextBox
+    Friend WithEvents cldDocumentDate As Libs.JS_DateEdit
+    Friend WithEvents LabelControl9 As Libs.JS_Label
+    Friend WithEvents txtiClosedName As Libs.JS_TextBox
+    Friend WithEvents cmbiData As Libs.JS_Combo
+    Friend WithEvents txtiAppName As Libs.JS_TextBox
+    Friend WithEvents cmbiClosed As Libs.JS_Combo
+    Friend WithEvents txtiDataName As Libs.JS_TextBox
+    Friend WithEvents LabelControl8 As Libs.JS_Label
+    Friend WithEvents LabelControl7 As Libs.JS_Label
+    Friend WithEvents cmbiApp As Libs.JS_Combo
+    Friend WithEvents LabelControl6 As Libs.JS_Label
+    Friend WithEvents cmbBranchID As Libs.JS_Combo
+    Friend WithEvents LabelControl4 As Libs.JS_Label
+    Friend WithEvents txtMemo1 As Libs.JS_TextBox
+    Friend WithEvents txtMemo2 As Libs.JS_TextBox
+    Friend WithEvents LabelControl2 As Libs.JS_Label
+    Friend WithEvents cmbObjectID As Libs.JS_Combo
+    Friend WithEvents txtObjectName As Libs.JS_TextBox
+    Friend WithEvents LabelControl1 As Libs.JS_Label
+    Friend WithEvents txtDocumentID As Libs.JS_TextBox
+    Friend WithEvents lbProjectID As Libs.JS_Label
+End Class

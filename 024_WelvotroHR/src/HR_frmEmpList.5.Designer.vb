@@ -1,0 +1,4 @@
+Partial Class HR_frmEmpList
+    Inherits Welvotro.Libs.JS_Form
+
+End Class

@@ -1,0 +1,752 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class HT_frmItemPrice
+    Inherits Libs.JS_Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim ButtonImageOptions1 As DevExpress.XtraEditors.ButtonsPanelControl.ButtonImageOptions = New DevExpress.XtraEditors.ButtonsPanelControl.ButtonImageOptions()
+        Dim ButtonImageOptions2 As DevExpress.XtraEditors.ButtonsPanelControl.ButtonImageOptions = New DevExpress.XtraEditors.ButtonsPanelControl.ButtonImageOptions()
+        Dim EditorButtonImageOptions1 As DevExpress.XtraEditors.Controls.EditorButtonImageOptions = New DevExpress.XtraEditors.Controls.EditorButtonImageOptions()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(HT_frmItemPrice))
+        Dim SerializableAppearanceObject1 As DevExpress.Utils.SerializableAppearanceObject = New DevExpress.Utils.SerializableAppearanceObject()
+        Me.DockManager1 = New DevExpress.XtraBars.Docking.DockManager()
+        Me.DockPanel1 = New DevExpress.XtraBars.Docking.DockPanel()
+        Me.DockPanel1_Container = New DevExpress.XtraBars.Docking.ControlContainer()
+        Me.JS_FindBar1 = New Welvotro.Libs.JS_FindBar()
+        Me.grbList = New Welvotro.Libs.JS_GroupControl()
+        Me.tabList = New DevExpress.XtraTab.XtraTabControl()
+        Me.pageList = New DevExpress.XtraTab.XtraTabPage()
+        Me.dgcList = New Welvotro.Libs.JS_GridControl()
+        Me.dgvList = New Welvotro.Libs.JS_GridView()
+        Me.pageDoc = New DevExpress.XtraTab.XtraTabPage()
+        Me.tabDetail = New DevExpress.XtraTab.XtraTabControl()
+        Me.pageItem = New DevExpress.XtraTab.XtraTabPage()
+        Me.flpTools = New DevExpress.Utils.FlyoutPanel()
+        Me.grbTool = New Welvotro.Libs.JS_GroupControl()
+        Me.btnEmp = New Welvotro.Libs.JS_Button()
+        Me.btnSeries = New Welvotro.Libs.JS_Button()
+        Me.btnItem = New Welvotro.Libs.JS_Button()
+        Me.btnExcel = New Welvotro.Libs.JS_Button()
+        Me.dgcItem = New Welvotro.Libs.JS_GridControl()
+        Me.dgvItem = New Welvotro.Libs.JS_GridView()
+        Me.pageEmp = New DevExpress.XtraTab.XtraTabPage()
+        Me.dgcEmp = New Welvotro.Libs.JS_GridControl()
+        Me.dgvEmp = New Welvotro.Libs.JS_GridView()
+        Me.tabCommon = New DevExpress.XtraTab.XtraTabControl()
+        Me.pageGeneral = New DevExpress.XtraTab.XtraTabPage()
+        Me.cmbKindID = New Welvotro.Libs.JS_Combo()
+        Me.JS_Label1 = New Welvotro.Libs.JS_Label()
+        Me.txtApplyName = New Welvotro.Libs.JS_TextBox()
+        Me.cmbApplyID = New Welvotro.Libs.JS_Combo()
+        Me.LabelControl5 = New Welvotro.Libs.JS_Label()
+        Me.chkIsBranch = New Welvotro.Libs.JS_CheckBox()
+        Me.cmbPeriodID2 = New Welvotro.Libs.JS_Combo()
+        Me.cmbPeriodID1 = New Welvotro.Libs.JS_Combo()
+        Me.txtMRowID = New Welvotro.Libs.JS_TextBox()
+        Me.LabelControl9 = New Welvotro.Libs.JS_Label()
+        Me.cmbBranchID = New Welvotro.Libs.JS_Combo()
+        Me.LabelControl4 = New Welvotro.Libs.JS_Label()
+        Me.txtMemo1 = New Welvotro.Libs.JS_TextBox()
+        Me.txtMemo2 = New Welvotro.Libs.JS_TextBox()
+        Me.LabelControl2 = New Welvotro.Libs.JS_Label()
+        Me.JS_ActionBar1 = New Welvotro.Libs.JS_ActionBar()
+        CType(Me.DockManager1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.DockPanel1.SuspendLayout()
+        Me.DockPanel1_Container.SuspendLayout()
+        CType(Me.grbList, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.grbList.SuspendLayout()
+        CType(Me.tabList, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.tabList.SuspendLayout()
+        Me.pageList.SuspendLayout()
+        CType(Me.dgcList, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.dgvList, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.pageDoc.SuspendLayout()
+        CType(Me.tabDetail, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.tabDetail.SuspendLayout()
+        Me.pageItem.SuspendLayout()
+        CType(Me.flpTools, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.flpTools.SuspendLayout()
+        CType(Me.grbTool, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.grbTool.SuspendLayout()
+        CType(Me.dgcItem, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.dgvItem, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.pageEmp.SuspendLayout()
+        CType(Me.dgcEmp, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.dgvEmp, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.tabCommon, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.tabCommon.SuspendLayout()
+        Me.pageGeneral.SuspendLayout()
+        CType(Me.cmbKindID.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.txtApplyName.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.cmbApplyID.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.chkIsBranch.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.cmbPeriodID2.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.cmbPeriodID1.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.txtMRowID.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.cmbBranchID.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.txtMemo1.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.txtMemo2.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'DockManager1
+        '
+        Me.DockManager1.DockingOptions.ShowCloseButton = False
+        Me.DockManager1.DockingOptions.ShowMaximizeButton = False
+        Me.DockManager1.Form = Me
+        Me.DockManager1.RootPanels.AddRange(New DevExpress.XtraBars.Docking.DockPanel() {Me.DockPanel1})
+        Me.DockManager1.TopZIndexControls.AddRange(New String() {"DevExpress.XtraBars.BarDockControl", "DevExpress.XtraBars.StandaloneBarDockControl", "System.Windows.Forms.StatusBar", "System.Windows.Forms.MenuStrip", "System.Windows.Forms.StatusStrip", "DevExpress.XtraBars.Ribbon.RibbonStatusBar", "DevExpress.XtraBars.Ribbon.RibbonControl", "DevExpress.XtraBars.Navigation.OfficeNavigationBar", "DevExpress.XtraBars.Navigation.TileNavPane", "DevExpress.XtraBars.TabFormControl"})
+        '
+        'DockPanel1
+        '
+        Me.DockPanel1.Controls.Add(Me.DockPanel1_Container)
+        Me.DockPanel1.Dock = DevExpress.XtraBars.Docking.DockingStyle.Right
+        Me.DockPanel1.ID = New System.Guid("0d30177e-116c-40f5-88ce-65f6e64017c0")
+        Me.DockPanel1.Location = New System.Drawing.Point(1070, 0)
+        Me.DockPanel1.Name = "DockPanel1"
+        Me.DockPanel1.Options.AllowDockAsTabbedDocument = False
+        Me.DockPanel1.Options.AllowDockFill = False
+        Me.DockPanel1.Options.FloatOnDblClick = False
+        Me.DockPanel1.Options.ShowCloseButton = False
+        Me.DockPanel1.Options.ShowMaximizeButton = False
+        Me.DockPanel1.OriginalSize = New System.Drawing.Size(280, 200)
+        Me.DockPanel1.Size = New System.Drawing.Size(280, 729)
+        Me.DockPanel1.Text = "Công cụ Tìm kiếm"
+        '
+        'DockPanel1_Container
+        '
+        Me.DockPanel1_Container.AutoScroll = True
+        Me.DockPanel1_Container.Controls.Add(Me.JS_FindBar1)
+        Me.DockPanel1_Container.Location = New System.Drawing.Point(4, 26)
+        Me.DockPanel1_Container.Name = "DockPanel1_Container"
+        Me.DockPanel1_Container.Size = New System.Drawing.Size(273, 700)
+        Me.DockPanel1_Container.TabIndex = 0
+        '
+        'JS_FindBar1
+        '
+        Me.JS_FindBar1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.JS_FindBar1.IsCustomImp = False
+        Me.JS_FindBar1.IsExcelUpdate = False
+        Me.JS_FindBar1.Location = New System.Drawing.Point(0, 0)
+        Me.JS_FindBar1.Name = "JS_FindBar1"
+        Me.JS_FindBar1.SelectedVisible = False
+        Me.JS_FindBar1.Size = New System.Drawing.Size(273, 700)
+        Me.JS_FindBar1.TabIndex = 0
+        '
+        'grbList
+        '
+        Me.grbList.AppearanceCaption.Font = New System.Drawing.Font("Tahoma", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.grbList.AppearanceCaption.Options.UseFont = True
+        Me.grbList.CaptionImageOptions.Image = My.Resources.Resources.right_16x16
+        Me.grbList.Controls.Add(Me.tabList)
+        Me.grbList.Controls.Add(Me.JS_ActionBar1)
+        ButtonImageOptions1.Image = My.Resources.Resources.left_16x16
+        ButtonImageOptions2.Image = My.Resources.Resources.up2_16x16
+        Me.grbList.CustomHeaderButtons.AddRange(New DevExpress.XtraEditors.ButtonPanel.IBaseButton() {New DevExpress.XtraEditors.ButtonsPanelControl.GroupBoxButton("Tình trạng", False, ButtonImageOptions1, DevExpress.XtraBars.Docking2010.ButtonStyle.PushButton, "Tình trạng chứng từ", -1, True, Nothing, True, False, True, "Status", -1), New DevExpress.XtraEditors.ButtonsPanelControl.GroupBoxButton("Tasks and Logs", False, ButtonImageOptions2, DevExpress.XtraBars.Docking2010.ButtonStyle.PushButton, "Tasks and Logs", -1, True, Nothing, True, False, True, "Task", -1)})
+        Me.grbList.CustomHeaderButtonsLocation = DevExpress.Utils.GroupElementLocation.AfterText
+        Me.grbList.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.grbList.IsCanEdit = False
+        Me.grbList.Location = New System.Drawing.Point(0, 0)
+        Me.grbList.Name = "grbList"
+        Me.grbList.Size = New System.Drawing.Size(1070, 729)
+        Me.grbList.TabIndex = 0
+        Me.grbList.Text = "BẢNG ĐƠN GIÁ LƯƠNG"
+        Me.grbList.Value = CType(0, Byte)
+        '
+        'tabList
+        '
+        Me.tabList.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
+        Me.tabList.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.tabList.Location = New System.Drawing.Point(2, 24)
+        Me.tabList.Margin = New System.Windows.Forms.Padding(0)
+        Me.tabList.Name = "tabList"
+        Me.tabList.SelectedTabPage = Me.pageList
+        Me.tabList.Size = New System.Drawing.Size(1066, 665)
+        Me.tabList.TabIndex = 0
+        Me.tabList.TabPages.AddRange(New DevExpress.XtraTab.XtraTabPage() {Me.pageList, Me.pageDoc})
+        '
+        'pageList
+        '
+        Me.pageList.Controls.Add(Me.dgcList)
+        Me.pageList.Name = "pageList"
+        Me.pageList.Padding = New System.Windows.Forms.Padding(1)
+        Me.pageList.Size = New System.Drawing.Size(1064, 639)
+        Me.pageList.Text = "Danh sách"
+        '
+        'dgcList
+        '
+        Me.dgcList.Location = New System.Drawing.Point(188, 28)
+        Me.dgcList.MainView = Me.dgvList
+        Me.dgcList.Margin = New System.Windows.Forms.Padding(0)
+        Me.dgcList.Name = "dgcList"
+        Me.dgcList.Size = New System.Drawing.Size(381, 195)
+        Me.dgcList.TabIndex = 0
+        Me.dgcList.ViewCollection.AddRange(New DevExpress.XtraGrid.Views.Base.BaseView() {Me.dgvList})
+        '
+        'dgvList
+        '
+        Me.dgvList.GridControl = Me.dgcList
+        Me.dgvList.Name = "dgvList"
+        '
+        'pageDoc
+        '
+        Me.pageDoc.Controls.Add(Me.tabDetail)
+        Me.pageDoc.Controls.Add(Me.tabCommon)
+        Me.pageDoc.ImeMode = System.Windows.Forms.ImeMode.NoControl
+        Me.pageDoc.Name = "pageDoc"
+        Me.pageDoc.Padding = New System.Windows.Forms.Padding(1)
+        Me.pageDoc.Size = New System.Drawing.Size(1064, 639)
+        Me.pageDoc.Text = "Chi tiết"
+        '
+        'tabDetail
+        '
+        Me.tabDetail.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
+        EditorButtonImageOptions1.Image = CType(resources.GetObject("EditorButtonImageOptions1.Image"), System.Drawing.Image)
+        EditorButtonImageOptions1.Location = DevExpress.XtraEditors.ImageLocation.TopCenter
+        Me.tabDetail.CustomHeaderButtons.AddRange(New DevExpress.XtraTab.Buttons.CustomHeaderButton() {New DevExpress.XtraTab.Buttons.CustomHeaderButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Glyph, "Tiện ích", -1, True, True, EditorButtonImageOptions1, SerializableAppearanceObject1, "", "Tool", Nothing)})
+        Me.tabDetail.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.tabDetail.Location = New System.Drawing.Point(1, 152)
+        Me.tabDetail.Margin = New System.Windows.Forms.Padding(0)
+        Me.tabDetail.MultiLine = DevExpress.Utils.DefaultBoolean.[False]
+        Me.tabDetail.Name = "tabDetail"
+        Me.tabDetail.SelectedTabPage = Me.pageItem
+        Me.tabDetail.Size = New System.Drawing.Size(1062, 486)
+        Me.tabDetail.TabIndex = 1
+        Me.tabDetail.TabPages.AddRange(New DevExpress.XtraTab.XtraTabPage() {Me.pageItem, Me.pageEmp})
+        '
+        'pageItem
+        '
+        Me.pageItem.Controls.Add(Me.flpTools)
+        Me.pageItem.Controls.Add(Me.dgcItem)
+        Me.pageItem.Name = "pageItem"
+        Me.pageItem.Size = New System.Drawing.Size(1060, 460)
+        Me.pageItem.Text = "Sản phẩm"
+        '
+        'flpTools
+        '
+        Me.flpTools.Controls.Add(Me.grbTool)
+        Me.flpTools.Location = New System.Drawing.Point(115, 34)
+        Me.flpTools.Name = "flpTools"
+        Me.flpTools.Options.AnchorType = DevExpress.Utils.Win.PopupToolWindowAnchor.BottomRightLeft
+        Me.flpTools.Options.AnimationType = DevExpress.Utils.Win.PopupToolWindowAnimation.Fade
+        Me.flpTools.Options.CloseOnHidingOwner = False
+        Me.flpTools.OptionsBeakPanel.CloseOnOuterClick = False
+        Me.flpTools.OwnerControl = Me.pageItem
+        Me.flpTools.Size = New System.Drawing.Size(219, 241)
+        Me.flpTools.TabIndex = 1
+        '
+        'grbTool
+        '
+        Me.grbTool.Controls.Add(Me.btnEmp)
+        Me.grbTool.Controls.Add(Me.btnSeries)
+        Me.grbTool.Controls.Add(Me.btnItem)
+        Me.grbTool.Controls.Add(Me.btnExcel)
+        Me.grbTool.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.grbTool.IsCanEdit = False
+        Me.grbTool.Location = New System.Drawing.Point(0, 0)
+        Me.grbTool.Name = "grbTool"
+        Me.grbTool.Size = New System.Drawing.Size(219, 241)
+        Me.grbTool.TabIndex = 0
+        Me.grbTool.Text = "Tiện ích"
+        Me.grbTool.Value = CType(0, Byte)
+        '
+        'btnEmp
+        '
+        Me.btnEmp.Appearance.Options.UseTextOptions = True
+        Me.btnEmp.Appearance.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Near
+        Me.btnEmp.DropDownArrowStyle = DevExpress.XtraEditors.DropDownArrowStyle.Show
+        Me.btnEmp.ImageOptions.Image = CType(resources.GetObject("btnEmp.ImageOptions.Image"), System.Drawing.Image)
+        Me.btnEmp.ImageOptions.Location = DevExpress.XtraEditors.ImageLocation.MiddleLeft
+        Me.btnEmp.IsCanEdit = False
+        Me.btnEmp.Location = New System.Drawing.Point(14, 88)
+        Me.btnEmp.MenuStrip = Nothing
+        Me.btnEmp.Name = "btnEmp"
+        Me.btnEmp.Size = New System.Drawing.Size(191, 23)
+        Me.btnEmp.TabIndex = 2
+        Me.btnEmp.Text = "Chọn danh sách nhân viên"
+        '
+        'btnSeries
+        '
+        Me.btnSeries.Appearance.Options.UseTextOptions = True
+        Me.btnSeries.Appearance.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Near
+        Me.btnSeries.DropDownArrowStyle = DevExpress.XtraEditors.DropDownArrowStyle.Show
+        Me.btnSeries.ImageOptions.Image = CType(resources.GetObject("btnSeries.ImageOptions.Image"), System.Drawing.Image)
+        Me.btnSeries.ImageOptions.Location = DevExpress.XtraEditors.ImageLocation.MiddleLeft
+        Me.btnSeries.IsCanEdit = False
+        Me.btnSeries.Location = New System.Drawing.Point(14, 30)
+        Me.btnSeries.MenuStrip = Nothing
+        Me.btnSeries.Name = "btnSeries"
+        Me.btnSeries.Size = New System.Drawing.Size(191, 23)
+        Me.btnSeries.TabIndex = 0
+        Me.btnSeries.Text = "Chọn dòng sản phẩm"
+        '
+        'btnItem
+        '
+        Me.btnItem.Appearance.Options.UseTextOptions = True
+        Me.btnItem.Appearance.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Near
+        Me.btnItem.DropDownArrowStyle = DevExpress.XtraEditors.DropDownArrowStyle.Show
+        Me.btnItem.ImageOptions.Image = CType(resources.GetObject("btnItem.ImageOptions.Image"), System.Drawing.Image)
+        Me.btnItem.ImageOptions.Location = DevExpress.XtraEditors.ImageLocation.MiddleLeft
+        Me.btnItem.IsCanEdit = False
+        Me.btnItem.Location = New System.Drawing.Point(13, 59)
+        Me.btnItem.MenuStrip = Nothing
+        Me.btnItem.Name = "btnItem"
+        Me.btnItem.Size = New System.Drawing.Size(191, 23)
+        Me.btnItem.TabIndex = 1
+        Me.btnItem.Text = "Chọn mã sản phẩm"
+        '
+        'btnExcel
+        '
+        Me.btnExcel.Appearance.Options.UseTextOptions = True
+        Me.btnExcel.Appearance.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Near
+        Me.btnExcel.DropDownArrowStyle = DevExpress.XtraEditors.DropDownArrowStyle.Show
+        Me.btnExcel.ImageOptions.Image = My.Resources.Resources.Excel
+        Me.btnExcel.ImageOptions.Location = DevExpress.XtraEditors.ImageLocation.MiddleLeft
+        Me.btnExcel.IsCanEdit = False
+        Me.btnExcel.Location = New System.Drawing.Point(14, 117)
+        Me.btnExcel.MenuStrip = Nothing
+        Me.btnExcel.Name = "btnExcel"
+        Me.btnExcel.Size = New System.Drawing.Size(191, 23)
+        Me.btnExcel.TabIndex = 3
+        Me.btnExcel.Text = "Nhận danh sách từ Excel"
+        '
+        'dgcItem
+        '
+        Me.dgcItem.Location = New System.Drawing.Point(659, 48)
+        Me.dgcItem.MainView = Me.dgvItem
+        Me.dgcItem.Name = "dgcItem"
+        Me.dgcItem.Size = New System.Drawing.Size(400, 200)
+        Me.dgcItem.TabIndex = 3
+        Me.dgcItem.ViewCollection.AddRange(New DevExpress.XtraGrid.Views.Base.BaseView() {Me.dgvItem})
+        '
+        'dgvItem
+        '
+        Me.dgvItem.GridControl = Me.dgcItem
+        Me.dgvItem.Name = "dgvItem"
+        '
+        'pageEmp
+        '
+        Me.pageEmp.Controls.Add(Me.dgcEmp)
+        Me.pageEmp.Name = "pageEmp"
+        Me.pageEmp.Size = New System.Drawing.Size(1060, 460)
+        Me.pageEmp.Text = "Nhân viên"
+        '
+        'dgcEmp
+        '
+        Me.dgcEmp.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.dgcEmp.Location = New System.Drawing.Point(0, 0)
+        Me.dgcEmp.MainView = Me.dgvEmp
+        Me.dgcEmp.Name = "dgcEmp"
+        Me.dgcEmp.Size = New System.Drawing.Size(1060, 460)
+        Me.dgcEmp.TabIndex = 2
+        Me.dgcEmp.ViewCollection.AddRange(New DevExpress.XtraGrid.Views.Base.BaseView() {Me.dgvEmp})
+        '
+        'dgvEmp
+        '
+        Me.dgvEmp.GridControl = Me.dgcEmp
+        Me.dgvEmp.Name = "dgvEmp"
+        '
+        'tabCommon
+        '
+        Me.tabCommon.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
+        Me.tabCommon.Dock = System.Windows.Forms.DockStyle.Top
+        Me.tabCommon.Location = New System.Drawing.Point(1, 1)
+        Me.tabCommon.Margin = New System.Windows.Forms.Padding(0)
+        Me.tabCommon.MultiLine = DevExpress.Utils.DefaultBoolean.[False]
+        Me.tabCommon.Name = "tabCommon"
+        Me.tabCommon.RightToLeftLayout = DevExpress.Utils.DefaultBoolean.[False]
+        Me.tabCommon.SelectedTabPage = Me.pageGeneral
+        Me.tabCommon.Size = New System.Drawing.Size(1062, 151)
+        Me.tabCommon.TabIndex = 0
+        Me.tabCommon.TabPages.AddRange(New DevExpress.XtraTab.XtraTabPage() {Me.pageGeneral})
+        '
+        'pageGeneral
+        '
+        Me.pageGeneral.AutoScroll = True
+        Me.pageGeneral.Controls.Add(Me.cmbKindID)
+        Me.pageGeneral.Controls.Add(Me.JS_Label1)
+        Me.pageGeneral.Controls.Add(Me.txtApplyName)
+        Me.pageGeneral.Controls.Add(Me.cmbApplyID)
+        Me.pageGeneral.Controls.Add(Me.LabelControl5)
+        Me.pageGeneral.Controls.Add(Me.chkIsBranch)
+        Me.pageGeneral.Controls.Add(Me.cmbPeriodID2)
+        Me.pageGeneral.Controls.Add(Me.cmbPeriodID1)
+        Me.pageGeneral.Controls.Add(Me.txtMRowID)
+        Me.pageGeneral.Controls.Add(Me.LabelControl9)
+        Me.pageGeneral.Controls.Add(Me.cmbBranchID)
+        Me.pageGeneral.Controls.Add(Me.LabelControl4)
+        Me.pageGeneral.Controls.Add(Me.txtMemo1)
+        Me.pageGeneral.Controls.Add(Me.txtMemo2)
+        Me.pageGeneral.Controls.Add(Me.LabelControl2)
+        Me.pageGeneral.Margin = New System.Windows.Forms.Padding(0)
+        Me.pageGeneral.Name = "pageGeneral"
+        Me.pageGeneral.Padding = New System.Windows.Forms.Padding(1)
+        Me.pageGeneral.Size = New System.Drawing.Size(1060, 125)
+        Me.pageGeneral.Text = "Thông tin chung"
+        '
+        'cmbKindID
+        '
+        Me.cmbKindID.ComboID = Nothing
+        Me.cmbKindID.DataSource = Nothing
+        Me.cmbKindID.EditValue = ""
+        Me.cmbKindID.EnterMoveNextControl = True
+        Me.cmbKindID.IsCanEdit = True
+        Me.cmbKindID.IsMenuHide = False
+        Me.cmbKindID.Location = New System.Drawing.Point(441, 39)
+        Me.cmbKindID.MenuID = ""
+        Me.cmbKindID.Name = "cmbKindID"
+        Me.cmbKindID.Properties.AllowDropDownWhenReadOnly = DevExpress.Utils.DefaultBoolean.[True]
+        Me.cmbKindID.Properties.AllowNullInput = DevExpress.Utils.DefaultBoolean.[True]
+        Me.cmbKindID.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Delete)})
+        Me.cmbKindID.Properties.CharacterCasing = CharacterCasing.Upper
+        Me.cmbKindID.Properties.MaxLength = 5
+        Me.cmbKindID.Properties.NullText = ""
+        Me.cmbKindID.Size = New System.Drawing.Size(100, 20)
+        Me.cmbKindID.TabIndex = 10
+        '
+        'JS_Label1
+        '
+        Me.JS_Label1.Location = New System.Drawing.Point(383, 42)
+        Me.JS_Label1.Name = "JS_Label1"
+        Me.JS_Label1.Size = New System.Drawing.Size(52, 14)
+        Me.JS_Label1.TabIndex = 9
+        Me.JS_Label1.Text = "Phân loại:"
+        '
+        'txtApplyName
+        '
+        Me.txtApplyName.EditValue = ""
+        Me.txtApplyName.Enabled = False
+        Me.txtApplyName.EnterMoveNextControl = True
+        Me.txtApplyName.IsASCII = False
+        Me.txtApplyName.IsCanEdit = False
+        Me.txtApplyName.Location = New System.Drawing.Point(188, 39)
+        Me.txtApplyName.Name = "txtApplyName"
+        Me.txtApplyName.Properties.MaxLength = 200
+        Me.txtApplyName.Size = New System.Drawing.Size(189, 20)
+        Me.txtApplyName.TabIndex = 8
+        '
+        'cmbApplyID
+        '
+        Me.cmbApplyID.ComboID = Nothing
+        Me.cmbApplyID.DataSource = Nothing
+        Me.cmbApplyID.EditValue = ""
+        Me.cmbApplyID.EnterMoveNextControl = True
+        Me.cmbApplyID.IsCanEdit = True
+        Me.cmbApplyID.IsMenuHide = False
+        Me.cmbApplyID.Location = New System.Drawing.Point(102, 39)
+        Me.cmbApplyID.MenuID = ""
+        Me.cmbApplyID.Name = "cmbApplyID"
+        Me.cmbApplyID.Properties.AllowDropDownWhenReadOnly = DevExpress.Utils.DefaultBoolean.[True]
+        Me.cmbApplyID.Properties.AllowNullInput = DevExpress.Utils.DefaultBoolean.[True]
+        Me.cmbApplyID.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Delete)})
+        Me.cmbApplyID.Properties.CharacterCasing = CharacterCasing.Upper
+        Me.cmbApplyID.Properties.NullText = ""
+        Me.cmbApplyID.Size = New System.Drawing.Size(80, 20)
+        Me.cmbApplyID.TabIndex = 7
+        '
+        'LabelControl5
+        '
+        Me.LabelControl5.Location = New System.Drawing.Point(25, 42)
+        Me.LabelControl5.Name = "LabelControl5"
+        Me.LabelControl5.Size = New System.Drawing.Size(75, 14)
+        Me.LabelControl5.TabIndex = 6
+        Me.LabelControl5.Text = "Áp dụng cho:"
+        '
+        'chkIsBranch
+        '
+        Me.chkIsBranch.EnterMoveNextControl = True
+        Me.chkIsBranch.IsCanEdit = True
+        Me.chkIsBranch.Location = New System.Drawing.Point(470, 15)
+        Me.chkIsBranch.Name = "chkIsBranch"
+        Me.chkIsBranch.Properties.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.chkIsBranch.Properties.Appearance.Options.UseFont = True
+        Me.chkIsBranch.Properties.AutoHeight = False
+        Me.chkIsBranch.Properties.AutoWidth = True
+        Me.chkIsBranch.Properties.Caption = "Áp dụng riêng"
+        Me.chkIsBranch.Size = New System.Drawing.Size(101, 20)
+        Me.chkIsBranch.TabIndex = 5
+        Me.chkIsBranch.TabStop = False
+        Me.chkIsBranch.ToolTip = "Không tick: Áp dụng cho tất cả đơn vị" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "Có Tick: Áp dụng riêng cho Đơn vị trên bảng giá"
+        Me.chkIsBranch.Value = 0
+        '
+        'cmbPeriodID2
+        '
+        Me.cmbPeriodID2.ComboID = Nothing
+        Me.cmbPeriodID2.DataSource = Nothing
+        Me.cmbPeriodID2.EditValue = ""
+        Me.cmbPeriodID2.EnterMoveNextControl = True
+        Me.cmbPeriodID2.IsCanEdit = True
+        Me.cmbPeriodID2.IsMenuHide = False
+        Me.cmbPeriodID2.Location = New System.Drawing.Point(383, 15)
+        Me.cmbPeriodID2.MenuID = ""
+        Me.cmbPeriodID2.Name = "cmbPeriodID2"
+        Me.cmbPeriodID2.Properties.AllowDropDownWhenReadOnly = DevExpress.Utils.DefaultBoolean.[True]
+        Me.cmbPeriodID2.Properties.AllowNullInput = DevExpress.Utils.DefaultBoolean.[True]
+        Me.cmbPeriodID2.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Delete)})
+        Me.cmbPeriodID2.Properties.CharacterCasing = CharacterCasing.Upper
+        Me.cmbPeriodID2.Properties.MaxLength = 5
+        Me.cmbPeriodID2.Properties.NullText = ""
+        Me.cmbPeriodID2.Size = New System.Drawing.Size(80, 20)
+        Me.cmbPeriodID2.TabIndex = 4
+        '
+        'cmbPeriodID1
+        '
+        Me.cmbPeriodID1.ComboID = Nothing
+        Me.cmbPeriodID1.DataSource = Nothing
+        Me.cmbPeriodID1.EditValue = ""
+        Me.cmbPeriodID1.EnterMoveNextControl = True
+        Me.cmbPeriodID1.IsCanEdit = True
+        Me.cmbPeriodID1.IsMenuHide = False
+        Me.cmbPeriodID1.Location = New System.Drawing.Point(297, 15)
+        Me.cmbPeriodID1.MenuID = ""
+        Me.cmbPeriodID1.Name = "cmbPeriodID1"
+        Me.cmbPeriodID1.Properties.AllowDropDownWhenReadOnly = DevExpress.Utils.DefaultBoolean.[True]
+        Me.cmbPeriodID1.Properties.AllowNullInput = DevExpress.Utils.DefaultBoolean.[True]
+        Me.cmbPeriodID1.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Delete)})
+        Me.cmbPeriodID1.Properties.CharacterCasing = CharacterCasing.Upper
+        Me.cmbPeriodID1.Properties.MaxLength = 5
+        Me.cmbPeriodID1.Properties.NullText = ""
+        Me.cmbPeriodID1.Size = New System.Drawing.Size(80, 20)
+        Me.cmbPeriodID1.TabIndex = 3
+        '
+        'txtMRowID
+        '
+        Me.txtMRowID.EditValue = ""
+        Me.txtMRowID.Enabled = False
+        Me.txtMRowID.EnterMoveNextControl = True
+        Me.txtMRowID.IsASCII = False
+        Me.txtMRowID.IsCanEdit = False
+        Me.txtMRowID.Location = New System.Drawing.Point(25, 88)
+        Me.txtMRowID.Name = "txtMRowID"
+        Me.txtMRowID.Properties.MaxLength = 20
+        Me.txtMRowID.Properties.ReadOnly = True
+        Me.txtMRowID.Size = New System.Drawing.Size(30, 20)
+        Me.txtMRowID.TabIndex = 14
+        Me.txtMRowID.TabStop = False
+        '
+        'LabelControl9
+        '
+        Me.LabelControl9.Location = New System.Drawing.Point(188, 18)
+        Me.LabelControl9.Name = "LabelControl9"
+        Me.LabelControl9.Size = New System.Drawing.Size(103, 14)
+        Me.LabelControl9.TabIndex = 2
+        Me.LabelControl9.Text = "Thời gian áp dụng:"
+        '
+        'cmbBranchID
+        '
+        Me.cmbBranchID.ComboID = Nothing
+        Me.cmbBranchID.DataSource = Nothing
+        Me.cmbBranchID.EditValue = ""
+        Me.cmbBranchID.EnterMoveNextControl = True
+        Me.cmbBranchID.IsCanEdit = True
+        Me.cmbBranchID.IsMenuHide = False
+        Me.cmbBranchID.Location = New System.Drawing.Point(102, 15)
+        Me.cmbBranchID.MenuID = ""
+        Me.cmbBranchID.Name = "cmbBranchID"
+        Me.cmbBranchID.Properties.AllowDropDownWhenReadOnly = DevExpress.Utils.DefaultBoolean.[True]
+        Me.cmbBranchID.Properties.AllowNullInput = DevExpress.Utils.DefaultBoolean.[True]
+        Me.cmbBranchID.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Delete)})
+        Me.cmbBranchID.Properties.CharacterCasing = CharacterCasing.Upper
+        Me.cmbBranchID.Properties.MaxLength = 5
+        Me.cmbBranchID.Properties.NullText = ""
+        Me.cmbBranchID.Size = New System.Drawing.Size(80, 20)
+        Me.cmbBranchID.TabIndex = 1
+        '
+        'LabelControl4
+        '
+        Me.LabelControl4.Location = New System.Drawing.Point(25, 18)
+        Me.LabelControl4.Name = "LabelControl4"
+        Me.LabelControl4.Size = New System.Drawing.Size(38, 14)
+        Me.LabelControl4.TabIndex = 0
+        Me.LabelControl4.Text = "Đơn vị:"
+        '
+        'txtMemo1
+        '
+        Me.txtMemo1.EditValue = ""
+        Me.txtMemo1.EnterMoveNextControl = True
+        Me.txtMemo1.IsASCII = False
+        Me.txtMemo1.IsCanEdit = True
+        Me.txtMemo1.Location = New System.Drawing.Point(102, 63)
+        Me.txtMemo1.Name = "txtMemo1"
+        Me.txtMemo1.Properties.MaxLength = 250
+        Me.txtMemo1.Size = New System.Drawing.Size(439, 20)
+        Me.txtMemo1.TabIndex = 12
+        '
+        'txtMemo2
+        '
+        Me.txtMemo2.EditValue = ""
+        Me.txtMemo2.EnterMoveNextControl = True
+        Me.txtMemo2.IsASCII = False
+        Me.txtMemo2.IsCanEdit = True
+        Me.txtMemo2.Location = New System.Drawing.Point(102, 86)
+        Me.txtMemo2.Name = "txtMemo2"
+        Me.txtMemo2.Properties.MaxLength = 250
+        Me.txtMemo2.Size = New System.Drawing.Size(439, 20)
+        Me.txtMemo2.TabIndex = 13
+        '
+        'LabelControl2
+        '
+        Me.LabelControl2.Location = New System.Drawing.Point(25, 66)
+        Me.LabelControl2.Name = "LabelControl2"
+        Me.LabelControl2.Size = New System.Drawing.Size(49, 14)
+        Me.LabelControl2.TabIndex = 11
+        Me.LabelControl2.Text = "Diễn giải:"
+        '
+        'JS_ActionBar1
+        '
+        Me.JS_ActionBar1.AddEnable = True
+        Me.JS_ActionBar1.AddImage = CType(resources.GetObject("JS_ActionBar1.AddImage"), System.Drawing.Image)
+        Me.JS_ActionBar1.AddText = "Thêm"
+        Me.JS_ActionBar1.AddToolTip = "Thêm mới (Ctrl+T)"
+        Me.JS_ActionBar1.AddVisible = True
+        Me.JS_ActionBar1.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.JS_ActionBar1.Appearance.Options.UseFont = True
+        Me.JS_ActionBar1.CloseEnable = True
+        Me.JS_ActionBar1.CloseImage = CType(resources.GetObject("JS_ActionBar1.CloseImage"), System.Drawing.Image)
+        Me.JS_ActionBar1.CloseText = "Đóng"
+        Me.JS_ActionBar1.CloseVisible = True
+        Me.JS_ActionBar1.DelEnable = True
+        Me.JS_ActionBar1.DelImage = CType(resources.GetObject("JS_ActionBar1.DelImage"), System.Drawing.Image)
+        Me.JS_ActionBar1.DelText = "Xóa"
+        Me.JS_ActionBar1.DelToolTip = "Xóa (Ctrl+B)"
+        Me.JS_ActionBar1.DelVisible = True
+        Me.JS_ActionBar1.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.JS_ActionBar1.EditEnable = True
+        Me.JS_ActionBar1.EditImage = CType(resources.GetObject("JS_ActionBar1.EditImage"), System.Drawing.Image)
+        Me.JS_ActionBar1.EditText = "Sửa"
+        Me.JS_ActionBar1.EditToolTip = "Sửa (Ctrl+E)"
+        Me.JS_ActionBar1.EditVisible = True
+        Me.JS_ActionBar1.IsShowAlert = True
+        Me.JS_ActionBar1.Location = New System.Drawing.Point(2, 689)
+        Me.JS_ActionBar1.Margin = New System.Windows.Forms.Padding(0)
+        Me.JS_ActionBar1.Name = "JS_ActionBar1"
+        Me.JS_ActionBar1.NaviEnable = True
+        Me.JS_ActionBar1.NaviVisible = True
+        Me.JS_ActionBar1.PrintEnable = True
+        Me.JS_ActionBar1.PrintImage = CType(resources.GetObject("JS_ActionBar1.PrintImage"), System.Drawing.Image)
+        Me.JS_ActionBar1.PrintText = "Xem/In"
+        Me.JS_ActionBar1.PrintToolTip = "Xem trước khi in (Ctrl+I)"
+        Me.JS_ActionBar1.PrintVisible = True
+        Me.JS_ActionBar1.SaveEnable = True
+        Me.JS_ActionBar1.SaveImage = CType(resources.GetObject("JS_ActionBar1.SaveImage"), System.Drawing.Image)
+        Me.JS_ActionBar1.SaveText = "Lưu"
+        Me.JS_ActionBar1.SaveToolTip = "Lưu (Ctrl+L)"
+        Me.JS_ActionBar1.SaveVisible = True
+        Me.JS_ActionBar1.Size = New System.Drawing.Size(1066, 38)
+        Me.JS_ActionBar1.TabIndex = 2
+        Me.JS_ActionBar1.UndoEnable = True
+        Me.JS_ActionBar1.UndoImage = CType(resources.GetObject("JS_ActionBar1.UndoImage"), System.Drawing.Image)
+        Me.JS_ActionBar1.UndoText = "Khôi phục"
+        Me.JS_ActionBar1.UndoToolTip = "Hủy bỏ (Ctrl+K)"
+        Me.JS_ActionBar1.UndoVisible = True
+        '
+        'HT_frmItemPrice
+        '
+        Me.Appearance.Options.UseFont = True
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(7.0!, 14.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(1350, 729)
+        Me.Controls.Add(Me.grbList)
+        Me.Controls.Add(Me.DockPanel1)
+        Me.Name = "HT_frmItemPrice"
+        Me.Padding = New System.Windows.Forms.Padding(0)
+        Me.Text = "Bảng đơn giá lương"
+        CType(Me.DockManager1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.DockPanel1.ResumeLayout(False)
+        Me.DockPanel1_Container.ResumeLayout(False)
+        CType(Me.grbList, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.grbList.ResumeLayout(False)
+        CType(Me.tabList, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.tabList.ResumeLayout(False)
+        Me.pageList.ResumeLayout(False)
+        CType(Me.dgcList, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.dgvList, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.pageDoc.ResumeLayout(False)
+        CType(Me.tabDetail, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.tabDetail.ResumeLayout(False)
+        Me.pageItem.ResumeLayout(False)
+        CType(Me.flpTools, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.flpTools.ResumeLayout(False)
+        CType(Me.grbTool, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.grbTool.ResumeLayout(False)
+        CType(Me.dgcItem, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.dgvItem, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.pageEmp.ResumeLayout(False)
+        CType(Me.dgcEmp, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.dgvEmp, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.tabCommon, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.tabCommon.ResumeLayout(False)
+        Me.pageGeneral.ResumeLayout(False)
+        Me.pageGeneral.PerformLayout()
+        CType(Me.cmbKindID.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.txtApplyName.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.cmbApplyID.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.chkIsBranch.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.cmbPeriodID2.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.cmbPeriodID1.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.txtMRowID.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.cmbBranchID.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.txtMemo1.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.txtMemo2.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents DockManager1 As DevExpress.XtraBars.Docking.DockManager
+    Friend WithEvents DockPanel1 As DevExpress.XtraBars.Docking.DockPanel
+    Friend WithEvents DockPanel1_Container As DevExpress.XtraBars.Docking.ControlContainer
+    Friend WithEvents grbList As Libs.JS_GroupControl
+    Friend WithEvents JS_FindBar1 As Libs.JS_FindBar
+    Friend WithEvents tabList As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents pageList As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents dgcList As Libs.JS_GridControl
+    Friend WithEvents dgvList As Libs.JS_GridView
+    Friend WithEvents pageDoc As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents tabDetail As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents pageItem As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents flpTools As DevExpress.Utils.FlyoutPanel
+    Friend WithEvents grbTool As Libs.JS_GroupControl
+    Friend WithEvents btnSeries As Libs.JS_Button
+    Friend WithEvents btnItem As Libs.JS_Button
+    Friend WithEvents btnExcel As Libs.JS_Button
+    Friend WithEvents dgcItem As Libs.JS_GridControl
+    Friend WithEvents dgvItem As Libs.JS_GridView
+    Friend WithEvents tabCommon As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents pageGeneral As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents chkIsBranch As Libs.JS_CheckBox
+    Friend WithEvents cmbPeriodID2 As Libs.JS_Combo
+    Friend WithEvents cmbPeriodID1 As Libs.JS_Combo
+    Friend WithEvents txtMRowID As Libs.JS_TextBox
+    Friend WithEvents LabelControl9 As Libs.JS_Label
+    Friend WithEvents cmbBranchID As Libs.JS_Combo
+    Friend WithEvents LabelControl4 As Libs.JS_Label
+    Friend WithEvents txtMemo1 As Libs.JS_TextBox
+    Friend WithEvents txtMemo2 As Libs.JS_TextBox
+    Friend WithEvents LabelControl2 As Libs.JS_Label
+    Friend WithEvents JS_ActionBar1 As Libs.JS_ActionBar
+    Friend WithEvents pageEmp As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents txtApplyName As Libs.JS_TextBox
+    Friend WithEvents cmbApplyID As Libs.JS_Combo
+    Friend WithEvents LabelControl5 As Libs.JS_Label
+    Friend WithEvents dgcEmp As Libs.JS_GridControl
+    Friend WithEvents dgvEmp As Libs.JS_GridView
+    Friend WithEvents btnEmp As Libs.JS_Button
+    Friend WithEvents cmbKindID As Libs.JS_Combo
+    Friend WithEvents JS_Label1 As Libs.JS_Label
+End Class

@@ -1,0 +1,160 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class HT_frmSeniorDay
+    Inherits Welvotro.Libs.JS_Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(HT_frmSeniorDay))
+        Me.dgcList = New Welvotro.Libs.JS_GridControl()
+        Me.dgvList = New Welvotro.Libs.JS_GridView()
+        Me.JS_ActionBar1 = New Welvotro.Libs.JS_ActionBar()
+        Me.txtJobTitleID = New Welvotro.Libs.JS_TextBox()
+        Me.dgcDetail = New Welvotro.Libs.JS_GridControl()
+        Me.dgvDetail = New Welvotro.Libs.JS_GridView()
+        CType(Me.dgcList, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.dgvList, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.txtJobTitleID.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.dgcDetail, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.dgvDetail, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'dgcList
+        '
+        Me.dgcList.Dock = System.Windows.Forms.DockStyle.Left
+        Me.dgcList.Location = New System.Drawing.Point(3, 3)
+        Me.dgcList.MainView = Me.dgvList
+        Me.dgcList.Name = "dgcList"
+        Me.dgcList.Size = New System.Drawing.Size(338, 517)
+        Me.dgcList.TabIndex = 0
+        Me.dgcList.ViewCollection.AddRange(New DevExpress.XtraGrid.Views.Base.BaseView() {Me.dgvList})
+        '
+        'dgvList
+        '
+        Me.dgvList.GridControl = Me.dgcList
+        Me.dgvList.GridID = ""
+        Me.dgvList.MouseMoving = False
+        Me.dgvList.Name = "dgvList"
+        '
+        'JS_ActionBar1
+        '
+        Me.JS_ActionBar1.AddEnable = True
+        Me.JS_ActionBar1.AddImage = My.Resources.Resources.Notes2
+        Me.JS_ActionBar1.AddText = "Mặc định"
+        Me.JS_ActionBar1.AddVisible = True
+        Me.JS_ActionBar1.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.JS_ActionBar1.Appearance.Options.UseFont = True
+        Me.JS_ActionBar1.CloseEnable = True
+        Me.JS_ActionBar1.CloseImage = CType(resources.GetObject("JS_ActionBar1.CloseImage"), System.Drawing.Image)
+        Me.JS_ActionBar1.CloseText = "Đóng"
+        Me.JS_ActionBar1.CloseVisible = True
+        Me.JS_ActionBar1.DataSource = Nothing
+        Me.JS_ActionBar1.DelEnable = True
+        Me.JS_ActionBar1.DelImage = CType(resources.GetObject("JS_ActionBar1.DelImage"), System.Drawing.Image)
+        Me.JS_ActionBar1.DelText = "Xóa"
+        Me.JS_ActionBar1.DelVisible = False
+        Me.JS_ActionBar1.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.JS_ActionBar1.EditEnable = True
+        Me.JS_ActionBar1.EditImage = CType(resources.GetObject("JS_ActionBar1.EditImage"), System.Drawing.Image)
+        Me.JS_ActionBar1.EditText = "Sửa"
+        Me.JS_ActionBar1.EditVisible = True
+        Me.JS_ActionBar1.IsAllow = False
+        Me.JS_ActionBar1.IsLockControl = True
+        Me.JS_ActionBar1.IsShowAlert = True
+        Me.JS_ActionBar1.Location = New System.Drawing.Point(3, 520)
+        Me.JS_ActionBar1.Name = "JS_ActionBar1"
+        Me.JS_ActionBar1.NaviEnable = True
+        Me.JS_ActionBar1.NaviVisible = True
+        Me.JS_ActionBar1.Position = -1
+        Me.JS_ActionBar1.PositionOld = 0
+        Me.JS_ActionBar1.PrintEnable = True
+        Me.JS_ActionBar1.PrintImage = CType(resources.GetObject("JS_ActionBar1.PrintImage"), System.Drawing.Image)
+        Me.JS_ActionBar1.PrintText = "Xem/In"
+        Me.JS_ActionBar1.PrintVisible = False
+        Me.JS_ActionBar1.SaveEnable = True
+        Me.JS_ActionBar1.SaveImage = CType(resources.GetObject("JS_ActionBar1.SaveImage"), System.Drawing.Image)
+        Me.JS_ActionBar1.SaveText = "Lưu"
+        Me.JS_ActionBar1.SaveVisible = True
+        Me.JS_ActionBar1.Size = New System.Drawing.Size(777, 38)
+        Me.JS_ActionBar1.TabIndex = 18
+        Me.JS_ActionBar1.UndoEnable = True
+        Me.JS_ActionBar1.UndoImage = CType(resources.GetObject("JS_ActionBar1.UndoImage"), System.Drawing.Image)
+        Me.JS_ActionBar1.UndoText = "Khôi phục"
+        Me.JS_ActionBar1.UndoVisible = True
+        '
+        'txtJobTitleID
+        '
+        Me.txtJobTitleID.EditValue = ""
+        Me.txtJobTitleID.Enabled = False
+        Me.txtJobTitleID.EnterMoveNextControl = True
+        Me.txtJobTitleID.IsASCII = False
+        Me.txtJobTitleID.IsCanEdit = False
+        Me.txtJobTitleID.Location = New System.Drawing.Point(431, 3)
+        Me.txtJobTitleID.Name = "txtJobTitleID"
+        Me.txtJobTitleID.Properties.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtJobTitleID.Properties.Appearance.Options.UseFont = True
+        Me.txtJobTitleID.Size = New System.Drawing.Size(100, 20)
+        Me.txtJobTitleID.TabIndex = 1
+        '
+        'dgcDetail
+        '
+        Me.dgcDetail.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.dgcDetail.Location = New System.Drawing.Point(341, 3)
+        Me.dgcDetail.MainView = Me.dgvDetail
+        Me.dgcDetail.Name = "dgcDetail"
+        Me.dgcDetail.Size = New System.Drawing.Size(439, 517)
+        Me.dgcDetail.TabIndex = 19
+        Me.dgcDetail.ViewCollection.AddRange(New DevExpress.XtraGrid.Views.Base.BaseView() {Me.dgvDetail})
+        '
+        'dgvDetail
+        '
+        Me.dgvDetail.GridControl = Me.dgcDetail
+        Me.dgvDetail.GridID = ""
+        Me.dgvDetail.MouseMoving = False
+        Me.dgvDetail.Name = "dgvDetail"
+        '
+        'HT_frmSeniorDay
+        '
+        Me.Appearance.Options.UseFont = True
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(7.0!, 14.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(783, 561)
+        Me.Controls.Add(Me.dgcDetail)
+        Me.Controls.Add(Me.txtJobTitleID)
+        Me.Controls.Add(Me.dgcList)
+        Me.Controls.Add(Me.JS_ActionBar1)
+        Me.IsShowed = False
+        Me.Name = "HT_frmSeniorDay"
+        Me.Text = "Thiết lập phép năm"
+        CType(Me.dgcList, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.dgvList, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.txtJobTitleID.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.dgcDetail, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.dgvDetail, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents dgcList As Welvotro.Libs.JS_GridControl
+    Friend WithEvents dgvList As Welvotro.Libs.JS_GridView
+    Friend WithEvents JS_ActionBar1 As Welvotro.Libs.JS_ActionBar
+    Friend WithEvents txtJobTitleID As Welvotro.Libs.JS_TextBox
+    Friend WithEvents dgcDetail As Welvotro.Libs.JS_GridControl
+    Friend WithEvents dgvDetail As Welvotro.Libs.JS_GridView
+End Class

@@ -1,0 +1,54 @@
+Partial Class MM_frmNorm
+    Inherits Libs.JS_Form
+
+    Friend WithEvents JS_ActionBar1 As Libs.JS_ActionBar
+    Friend WithEvents JS_GroupControl1 As Libs.JS_GroupControl
+    Friend WithEvents tabList As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents pageList As Libs.JS_XtraTabPage
+    Friend WithEvents dgcList As Libs.JS_GridControl
+    Friend WithEvents dgbList As Libs.JS_GridBand
+    Friend WithEvents JS_FindBar1 As Libs.JS_FindBar
+    Friend WithEvents pageItem As Libs.JS_XtraTabPage
+    Friend WithEvents tabCommon As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents pageGeneral As Libs.JS_XtraTabPage
+    Friend WithEvents tabDetail As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents pageM As Libs.JS_XtraTabPage
+    Friend WithEvents dgcItemM As Libs.JS_GridControl
+    Friend WithEvents dgvItemM As Libs.JS_GridView
+    Friend WithEvents pageDev As Libs.JS_XtraTabPage
+    Friend WithEvents flpTools As DevExpress.Utils.FlyoutPanel
+    Friend WithEvents grbTool As Libs.JS_GroupControl
+    Friend WithEvents pageS As Libs.JS_XtraTabPage
+    Friend WithEvents pageJ As Libs.JS_XtraTabPage
+    Friend WithEvents txtFItemID As Libs.JS_TextBox
+    Friend WithEvents LabelControl1 As Libs.JS_Label
+    Friend WithEvents txtItemName1 As Libs.JS_TextBox
+    Friend WithEvents LabelControl3 As Libs.JS_Label
+    Friend WithEvents cmbFSizeID As Libs.JS_Combo
+    Friend WithEvents cmbFColorID As Libs.JS_Combo
+    Friend WithEvents LabelControl2 As Libs.JS_Label
+    Friend WithEvents cldVerDate1 As Libs.JS_DateEdit
+    Friend WithEvents txtUMID2 As Libs.JS_TextBox
+    Friend WithEvents LabelControl5 As Libs.JS_Label
+    Friend WithEvents txtUMID1 As Libs.JS_TextBox
+    Friend WithEvents LabelControl4 As Libs.JS_Label
+    Friend WithEvents txtMemo1 As Libs.JS_TextBox
+    Friend WithEvents LabelControl6 As Libs.JS_Label
+    Friend WithEvents nudFactor2 As Libs.JS_CalcEdit
+    Friend WithEvents nudFactor1 As Libs.JS_CalcEdit
+    Friend WithEvents LabelControl8 As Libs.JS_Label
+    Friend WithEvents LabelControl7 As Libs.JS_Label
+    Friend WithEvents dgcItemS As Libs.JS_GridControl
+    Friend WithEvents dgvItemS As Libs.JS_GridView
+    Friend WithEvents dgcItemJ As Libs.JS_GridControl
+    Friend WithEvents dgvItemJ As Libs.JS_GridView
+    Friend WithEvents txtMRowID As Libs.JS_TextBox
+    Friend WithEvents txtRemark As DevExpress.XtraEditors.MemoEdit
+    Friend WithEvents txtTRowID As Libs.JS_TextBox
+    Friend WithEvents btnAP As Libs.JS_Button
+    Friend WithEvents btnCopy1 As Libs.JS_Button
+    Friend WithEvents flpTree As DevExpress.Utils.FlyoutPanel
+    Friend WithEvents TreeList1 As DevExpress.XtraTreeList.TreeList
+    Friend WithEvents btnExcel As Libs.JS_Button
+    Friend WithEvents txtItemID As Libs.JS_TextBox
+End Class

@@ -1,0 +1,176 @@
+Option Compare Text
+
+Imports Welvotro.Libs
+
+Imports Welvotro.AP.Func
+Imports Welvotro.CL.Func
+
+Partial Public Class MM_frmNorm
+    Inherits Welvotro.Libs.JS_Form
+
+    Private Sub CustomButtonClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.Docking2010.BaseButtonEventArgs) _
+        Handles JS_GroupControl1.CustomButtonClick
+
+        ' Buttons act only while iStatus is 1; any other status ignores the click.
+        If iStatus <> 1 Then Exit Sub
+
+        Select Case e.Button.Properties.Tag
+            Case "Level"
+                If tabList.SelectedTabPage Is pageItem Then
+                    ' On the item page only the open item is passed to NormLevel; from the list
+                    ' page an empty ID is passed instead.
+                    If List.NormLevel(txtItemID.Text) = True Then
+                        Call JS_Funs.JS_ShowAlert(Me, "Đã thực hiện xong.", "Thông báo . . .")
+                    End If
+                Else
+                    If List.NormLevel("") = True Then
+                        Call JS_Funs.JS_ShowAlert(Me, "Đã thực hiện xong.", "Thông báo . . .")
+                    End If
+                End If
+            Case "Tree"
+                If tabList.SelectedTabPage Is pageList Then Exit Sub
+                ' The Tree button toggles the panel, so a second click hides it and returns
+                ' without loading anything.
+                If flpTree.IsPopupOpen Then
+                    flpTree.HidePopup()
+                    Exit Sub
+                End If
+                flpTree.ShowPopup()
+                If tabList.SelectedTabPage Is pageItem Then Exit Sub
+                Call TreeList()
+            Case "Task"
+                If tabList.SelectedTabPage Is pageList Then Exit Sub
+                ' A task can only be opened once a version is chosen in cmbVerID.
+                If cmbVerID.Text.Equals("") Then Exit Sub
+
+                Dim tsk As AP.AP_clsTask
+                tsk = New AP.AP_clsTask With {.MenuID = MenuAllow.MenuID, .MRowID = txtMRowID.Text, .EntryID = txtFItemID.Text}
+                Call AP_ShowTaskPanel(tsk)
+            Case "Status"
+                If tabList.SelectedTabPage Is pageList Then Exit Sub
+                If cmbVerID.Text.Equals("") Then Exit Sub
+                ' The Status button toggles the panel, and the entry bar reloads only when the
+                ' panel is opened.
+                If flpEntryBar.IsPopupOpen Then
+                    flpEntryBar.HidePopup()
+                    Exit Sub
+                End If
+                flpEntryBar.ShowPopup()
+                With EntryBar
+                    .MenuID = MenuAllow.MenuID
+                    .BranchID = JS_BranchID
+                    ' The status panel is keyed by txtTRowID, while the task panel uses txtMRowID.
+                    .MRowID = txtTRowID.Text
+                    .DataLoad()
+                End With
+        End Select
+    End Sub
+
+    Private Sub btnPer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPer.Click
+        ' The summary type is set to Max before SummaryValue is read. For example, scrap rows of
+        ' 2, 5 and 3.5 give 5.
+        dgvItemS.Columns("ScrapPer").SummaryItem.SummaryType = DevExpress.Data.SummaryItemType.Max
+        nudScrapPer1.Value = CDec(dgvItemS.Columns("ScrapPer").SummaryItem.SummaryValue)
+    End Sub
+
+    Private Sub GridM()
+        Dim JS_ComboX1 As Libs.JS_ComboX
+        Dim Cmb1 As CL.CL_cmbItemList
+
+        Dim JS_ComboX2 As Libs.JS_ComboX
+        Dim Cmb2 As CL.CL_cmbItemColor
+
+        Dim JS_ComboX3 As Libs.JS_ComboX
+        Dim Cmb3 As CL.CL_cmbItemSize
+
+        Dim JS_ComboX4 As Libs.JS_ComboX
+        Dim Cmb4 As CL.CL_cmbPMVer
+
+        dgcItemM.Dock = DockStyle.Fill
+        With New Libs.JS_GridLayout
+            ' The "M" suffix gives this grid a layout of its own under the menu ID.
+            .GridID = MenuAllow.MenuID & "M" : .GridView = dgvItemM : .GridLayout()
+        End With
+
+        With dgvItemM
+            .OptionsBehavior.AllowAddRows = DevExpress.Utils.DefaultBoolean.True
+            .OptionsBehavior.AllowDeleteRows = DevExpress.Utils.DefaultBoolean.True
+
+            .OptionsBehavior.EditingMode = DevExpress.XtraGrid.Views.Grid.GridEditingMode.Inplace
+            .OptionsBehavior.EditorShowMode = DevExpress.Utils.EditorShowMode.Default
+
+            .OptionsSelection.MultiSelect = True
+            .OptionsSelection.MultiSelectMode = DevExpress.XtraGrid.Views.Grid.GridMultiSelectMode.CellSelect
+
+            .OptionsView.ShowAutoFilterRow = True
+
+            ' These unit columns stay pinned on the right while the grid scrolls sideways.
+            .Columns("UMID3").Fixed = DevExpress.XtraGrid.Columns.FixedStyle.Right
+            .Columns("UMID2").Fixed = DevExpress.XtraGrid.Columns.FixedStyle.Right
+            .Columns("UMID1").Fixed = DevExpress.XtraGrid.Columns.FixedStyle.Right
+
+        End With
+
+        JS_ComboX1 = TryCast(dgvItemM.Columns("MItemID").ColumnEdit, JS_ComboX)
+        ' Only unlocked items whose iItem is 2, 7 or 9 are offered as materials.
+        Cmb1 = New CL.CL_cmbItemList With {.ComboX = JS_ComboX1, .Where = " WHERE (IsLocked=0) And (iItem IN (2,7,9))"}
+        Cmb1.DataLoad()
+
+        JS_ComboX2 = TryCast(dgvItemM.Columns("MColorID").ColumnEdit, JS_ComboX)
+        Cmb2 = New CL.CL_cmbItemColor With {.ComboX = JS_ComboX2, .Where = " WHERE (IsLocked=0)"}
+        Cmb2.DataLoad()
+
+        JS_ComboX3 = TryCast(dgvItemM.Columns("MSizeID").ColumnEdit, JS_ComboX)
+        Cmb3 = New CL.CL_cmbItemSize With {.ComboX = JS_ComboX3, .Where = " WHERE (IsLocked=0)"}
+        Cmb3.DataLoad()
+
+        JS_ComboX4 = TryCast(dgvItemM.Columns("MVerID").ColumnEdit, JS_ComboX)
+        Cmb4 = New CL.CL_cmbPMVer With {.ComboX = JS_ComboX4, .Where = " WHERE (IsLocked=0)"}
+        Cmb4.DataLoad()
+    End Sub
+
+    Private Function IsCheckDetailM() As Boolean
+        IsCheckDetailM = True
+        ' Pending edits are committed first, so every row reads as Unchanged after this check.
+        DetailM.DataList.AcceptChanges()
+        dgvItemM.ErrorReset()
+
+        For Each ro As DataRow In DetailM.DataList.Rows
+            ro.ClearErrors()
+            ' Rows with no material are not validated.
+            If ro("MItemID").Equals("") Then Continue For
+            If CBool(ro("IsColor")) = True Then
+                If JS_IsNull(ro("MColorID"), "").Equals("") = True Then
+                    ' A hidden column is shown so the user can see the cell error.
+                    ro.SetColumnError("MColorID", "Ô (Cell) này bắt buộc nhập.") : dgvItemM.Columns("MColorID").Visible = True
+                End If
+            End If
+            If CBool(ro("IsSize")) = True Then
+                If JS_IsNull(ro("MSizeID"), "").Equals("") = True Then
+                    ro.SetColumnError("MSizeID", "Ô (Cell) này bắt buộc nhập.") : dgvItemM.Columns("MSizeID").Visible = True
+                End If
+            End If
+            If ro.HasErrors Then ro.RowError = "Dòng này có Ô (Cell) bị báo lỗi"
+        Next
+
+        ' The check fails if any row was marked above.
+        If DetailM.DataList.HasErrors Then IsCheckDetailM = False
+    End Function
+
+    Private Function IsCheckOneSelf() As Boolean
+        ' Under Option Compare Text this = ignores case, so IDs that differ only in case count as
+        ' the same item.
+        Dim vList = (From Ro In DetailM.DataList Select ItemID = Ro("ItemID").ToString, MItemID = Ro("MItemID").ToString Where ItemID = MItemID)
+
+        ' True means a row uses its own product as a material, and the message goes to the action
+        ' bar.
+        If vList.Count > 0 Then
+            With JS_Common.JS_Msg : .Msg1 = "Sản phẩm không thể là Nguyên liệu của chính nó được." : .Msg2 = "The Product and Material can not the same" : End With
+            JS_ActionBar1.Msg = JS_Common.JS_Msg
+            Return True
+        Else
+            Return False
+        End If
+    End Function
+
+End Class

@@ -1,0 +1,55 @@
+Partial Class MM_frmOrder
+    Inherits Welvotro.Libs.JS_Form
+
+    Friend WithEvents JS_ActionBar1 As Welvotro.Libs.JS_ActionBar
+    Friend WithEvents JS_GroupControl1 As Welvotro.Libs.JS_GroupControl
+    Friend WithEvents tabList As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents pageList As Welvotro.Libs.JS_XtraTabPage
+    Friend WithEvents SplitContainerControl1 As Welvotro.Libs.JS_SplitContainerControl
+    Friend WithEvents dgcList As Welvotro.Libs.JS_GridControl
+    Friend WithEvents dgvList As Welvotro.Libs.JS_GridView
+    Friend WithEvents JS_FindBar1 As Welvotro.Libs.JS_FindBar
+    Friend WithEvents pageDoc As Welvotro.Libs.JS_XtraTabPage
+    Friend WithEvents tabCommon As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents pageGeneral As Welvotro.Libs.JS_XtraTabPage
+    Friend WithEvents btnAutoID As Welvotro.Libs.JS_Button
+    Friend WithEvents txtMRowID As Welvotro.Libs.JS_TextBox
+    Friend WithEvents cldOrderDate As Welvotro.Libs.JS_DateEdit
+    Friend WithEvents LabelControl9 As Welvotro.Libs.JS_Label
+    Friend WithEvents txtiClosedName As Welvotro.Libs.JS_TextBox
+    Friend WithEvents txtiAppName As Welvotro.Libs.JS_TextBox
+    Friend WithEvents cmbiClosed As Welvotro.Libs.JS_Combo
+    Friend WithEvents LabelControl8 As Welvotro.Libs.JS_Label
+    Friend WithEvents LabelControl7 As Welvotro.Libs.JS_Label
+    Friend WithEvents cmbiApp As Welvotro.Libs.JS_Combo
+    Friend WithEvents cmbBranchID As Welvotro.Libs.JS_Combo
+    Friend WithEvents LabelControl4 As Welvotro.Libs.JS_Label
+    Friend WithEvents txtMemo1 As Welvotro.Libs.JS_TextBox
+    Friend WithEvents txtMemo2 As Welvotro.Libs.JS_TextBox
+    Friend WithEvents LabelControl2 As Welvotro.Libs.JS_Label
+    Friend WithEvents txtOrderID As Welvotro.Libs.JS_TextBox
+    Friend WithEvents lbProjectID As Welvotro.Libs.JS_Label
+    Friend WithEvents tabDetail As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents pageF As Welvotro.Libs.JS_XtraTabPage
+    Friend WithEvents dgcItemF As Welvotro.Libs.JS_GridControl
+    Friend WithEvents dgvItemF As Welvotro.Libs.JS_GridView
+    Friend WithEvents LabelControl3 As Welvotro.Libs.JS_Label
+    Friend WithEvents pageDev As Welvotro.Libs.JS_XtraTabPage
+    Friend WithEvents LabelControl13 As Welvotro.Libs.JS_Label
+    Friend WithEvents txtDevShipper As Welvotro.Libs.JS_TextBox
+    Friend WithEvents LabelControl11 As Welvotro.Libs.JS_Label
+    Friend WithEvents txtDevDriver As Welvotro.Libs.JS_TextBox
+    Friend WithEvents LabelControl14 As Welvotro.Libs.JS_Label
+    Friend WithEvents txtDevReceiver As Welvotro.Libs.JS_TextBox
+    Friend WithEvents LabelControl15 As Welvotro.Libs.JS_Label
+    Friend WithEvents txtDevMobile As Welvotro.Libs.JS_TextBox
+    Friend WithEvents LabelControl17 As Welvotro.Libs.JS_Label
+    Friend WithEvents txtDevTel As Welvotro.Libs.JS_TextBox
+    Friend WithEvents LabelControl16 As Welvotro.Libs.JS_Label
+    Friend WithEvents flpTools As DevExpress.Utils.FlyoutPanel
+    Friend WithEvents grbTool As Welvotro.Libs.JS_GroupControl
+    Friend WithEvents btnItemBal As Welvotro.Libs.JS_Button
+    Friend WithEvents btnExcel As Welvotro.Libs.JS_Button
+    Friend WithEvents cmbObjectID As Welvotro.Libs.JS_Combo
+    Friend WithEvents LabelControl5 As Welvotro.Libs.JS_Label
+End Class

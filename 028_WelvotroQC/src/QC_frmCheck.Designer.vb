@@ -1,0 +1,986 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class QC_frmCheck
+    Inherits Welvotro.Libs.JS_Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(QC_frmCheck))
+        Dim ButtonImageOptions1 As DevExpress.XtraEditors.ButtonsPanelControl.ButtonImageOptions = New DevExpress.XtraEditors.ButtonsPanelControl.ButtonImageOptions()
+        Dim ButtonImageOptions2 As DevExpress.XtraEditors.ButtonsPanelControl.ButtonImageOptions = New DevExpress.XtraEditors.ButtonsPanelControl.ButtonImageOptions()
+        Dim EditorButtonImageOptions1 As DevExpress.XtraEditors.Controls.EditorButtonImageOptions = New DevExpress.XtraEditors.Controls.EditorButtonImageOptions()
+        Dim SerializableAppearanceObject1 As DevExpress.Utils.SerializableAppearanceObject = New DevExpress.Utils.SerializableAppearanceObject()
+        Dim EditorButtonImageOptions2 As DevExpress.XtraEditors.Controls.EditorButtonImageOptions = New DevExpress.XtraEditors.Controls.EditorButtonImageOptions()
+        Dim SerializableAppearanceObject2 As DevExpress.Utils.SerializableAppearanceObject = New DevExpress.Utils.SerializableAppearanceObject()
+        Me.JS_ActionBar1 = New Welvotro.Libs.JS_ActionBar()
+        Me.JS_GroupControl1 = New Welvotro.Libs.JS_GroupControl()
+        Me.tabList = New DevExpress.XtraTab.XtraTabControl()
+        Me.pageList = New Welvotro.Libs.JS_XtraTabPage()
+        Me.SplitContainerControl1 = New Welvotro.Libs.JS_SplitContainerControl()
+        Me.dgcList = New Welvotro.Libs.JS_GridControl()
+        Me.dgvList = New Welvotro.Libs.JS_GridView()
+        Me.JS_FindBar1 = New Welvotro.Libs.JS_FindBar()
+        Me.pageDoc = New Welvotro.Libs.JS_XtraTabPage()
+        Me.tabDetail = New DevExpress.XtraTab.XtraTabControl()
+        Me.pageItem = New Welvotro.Libs.JS_XtraTabPage()
+        Me.dgcItem = New Welvotro.Libs.JS_GridControl()
+        Me.dgvItem = New Welvotro.Libs.JS_GridView()
+        Me.flpTools = New DevExpress.Utils.FlyoutPanel()
+        Me.grbTool = New Welvotro.Libs.JS_GroupControl()
+        Me.grbBarcode = New Welvotro.Libs.JS_GroupControl()
+        Me.txtEntryID = New DevExpress.XtraEditors.ButtonEdit()
+        Me.lblIRSID = New Welvotro.Libs.JS_Label()
+        Me.btnEntryID = New Welvotro.Libs.JS_Button()
+        Me.pageDetail = New Welvotro.Libs.JS_XtraTabPage()
+        Me.dgcDetail = New Welvotro.Libs.JS_GridControl()
+        Me.dgvDetail = New Welvotro.Libs.JS_GridView()
+        Me.tabCommon = New DevExpress.XtraTab.XtraTabControl()
+        Me.pageGeneral = New Welvotro.Libs.JS_XtraTabPage()
+        Me.cmbQCmodeID = New Welvotro.Libs.JS_Combo()
+        Me.cmbStaffID = New Welvotro.Libs.JS_Combo()
+        Me.JS_Label2 = New Welvotro.Libs.JS_Label()
+        Me.cmbStandardID = New Welvotro.Libs.JS_Combo()
+        Me.JS_Label1 = New Welvotro.Libs.JS_Label()
+        Me.cmbObjectID = New Welvotro.Libs.JS_Combo()
+        Me.LabelControl10 = New Welvotro.Libs.JS_Label()
+        Me.cmbTransRS = New Welvotro.Libs.JS_Combo()
+        Me.LabelControl1 = New Welvotro.Libs.JS_Label()
+        Me.txtiAppName = New Welvotro.Libs.JS_TextBox()
+        Me.btnAutoID = New Welvotro.Libs.JS_Button()
+        Me.txtMRowID = New Welvotro.Libs.JS_TextBox()
+        Me.cldCheckDate = New Welvotro.Libs.JS_DateEdit()
+        Me.LabelControl9 = New Welvotro.Libs.JS_Label()
+        Me.txtiClosedName = New Welvotro.Libs.JS_TextBox()
+        Me.cmbiClosed = New Welvotro.Libs.JS_Combo()
+        Me.LabelControl8 = New Welvotro.Libs.JS_Label()
+        Me.LabelControl7 = New Welvotro.Libs.JS_Label()
+        Me.cmbiApp = New Welvotro.Libs.JS_Combo()
+        Me.cmbBranchID = New Welvotro.Libs.JS_Combo()
+        Me.LabelControl4 = New Welvotro.Libs.JS_Label()
+        Me.txtMemo1 = New Welvotro.Libs.JS_TextBox()
+        Me.txtMemo2 = New Welvotro.Libs.JS_TextBox()
+        Me.LabelControl2 = New Welvotro.Libs.JS_Label()
+        Me.txtCheckID = New Welvotro.Libs.JS_TextBox()
+        Me.lbProjectID = New Welvotro.Libs.JS_Label()
+        CType(Me.JS_GroupControl1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.JS_GroupControl1.SuspendLayout()
+        CType(Me.tabList, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.tabList.SuspendLayout()
+        Me.pageList.SuspendLayout()
+        CType(Me.SplitContainerControl1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SplitContainerControl1.SuspendLayout()
+        CType(Me.dgcList, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.dgvList, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.pageDoc.SuspendLayout()
+        CType(Me.tabDetail, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.tabDetail.SuspendLayout()
+        Me.pageItem.SuspendLayout()
+        CType(Me.dgcItem, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.dgvItem, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.flpTools, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.flpTools.SuspendLayout()
+        CType(Me.grbTool, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.grbBarcode, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.grbBarcode.SuspendLayout()
+        CType(Me.txtEntryID.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.pageDetail.SuspendLayout()
+        CType(Me.dgcDetail, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.dgvDetail, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.tabCommon, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.tabCommon.SuspendLayout()
+        Me.pageGeneral.SuspendLayout()
+        CType(Me.cmbQCmodeID.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.cmbStaffID.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.cmbStandardID.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.cmbObjectID.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.cmbTransRS.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.txtiAppName.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.txtMRowID.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.cldCheckDate.Properties.CalendarTimeProperties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.cldCheckDate.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.txtiClosedName.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.cmbiClosed.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.cmbiApp.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.cmbBranchID.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.txtMemo1.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.txtMemo2.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.txtCheckID.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'JS_ActionBar1
+        '
+        Me.JS_ActionBar1.AddEnable = True
+        Me.JS_ActionBar1.AddImage = CType(resources.GetObject("JS_ActionBar1.AddImage"), System.Drawing.Image)
+        Me.JS_ActionBar1.AddText1 = "Thêm"
+        Me.JS_ActionBar1.AddText2 = "Add"
+        Me.JS_ActionBar1.AddVisible = True
+        Me.JS_ActionBar1.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.JS_ActionBar1.Appearance.Options.UseFont = True
+        Me.JS_ActionBar1.CloseEnable = True
+        Me.JS_ActionBar1.CloseImage = CType(resources.GetObject("JS_ActionBar1.CloseImage"), System.Drawing.Image)
+        Me.JS_ActionBar1.CloseText1 = "Đóng"
+        Me.JS_ActionBar1.CloseText2 = "Close"
+        Me.JS_ActionBar1.CloseVisible = True
+        Me.JS_ActionBar1.DelEnable = True
+        Me.JS_ActionBar1.DelImage = CType(resources.GetObject("JS_ActionBar1.DelImage"), System.Drawing.Image)
+        Me.JS_ActionBar1.DelText1 = "Xóa"
+        Me.JS_ActionBar1.DelText2 = "Del"
+        Me.JS_ActionBar1.DelVisible = True
+        Me.JS_ActionBar1.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.JS_ActionBar1.EditEnable = True
+        Me.JS_ActionBar1.EditImage = CType(resources.GetObject("JS_ActionBar1.EditImage"), System.Drawing.Image)
+        Me.JS_ActionBar1.EditText1 = "Sửa"
+        Me.JS_ActionBar1.EditText2 = "Edit"
+        Me.JS_ActionBar1.EditVisible = True
+        Me.JS_ActionBar1.IsAllow = False
+        Me.JS_ActionBar1.IsLockControl = True
+        Me.JS_ActionBar1.IsShowAlert = True
+        Me.JS_ActionBar1.Location = New System.Drawing.Point(1, 522)
+        Me.JS_ActionBar1.Margin = New System.Windows.Forms.Padding(0)
+        Me.JS_ActionBar1.Name = "JS_ActionBar1"
+        Me.JS_ActionBar1.NaviEnable = True
+        Me.JS_ActionBar1.NaviVisible = True
+        Me.JS_ActionBar1.PrintEnable = True
+        Me.JS_ActionBar1.PrintImage = CType(resources.GetObject("JS_ActionBar1.PrintImage"), System.Drawing.Image)
+        Me.JS_ActionBar1.PrintText1 = "Xem/In"
+        Me.JS_ActionBar1.PrintText2 = "Print"
+        Me.JS_ActionBar1.PrintVisible = True
+        Me.JS_ActionBar1.SaveEnable = True
+        Me.JS_ActionBar1.SaveImage = CType(resources.GetObject("JS_ActionBar1.SaveImage"), System.Drawing.Image)
+        Me.JS_ActionBar1.SaveText1 = "Lưu"
+        Me.JS_ActionBar1.SaveText2 = "Save"
+        Me.JS_ActionBar1.SaveVisible = True
+        Me.JS_ActionBar1.Size = New System.Drawing.Size(1082, 38)
+        Me.JS_ActionBar1.TabIndex = 1
+        Me.JS_ActionBar1.UndoEnable = True
+        Me.JS_ActionBar1.UndoImage = CType(resources.GetObject("JS_ActionBar1.UndoImage"), System.Drawing.Image)
+        Me.JS_ActionBar1.UndoText1 = "Khôi phục"
+        Me.JS_ActionBar1.UndoText2 = "UnSave"
+        Me.JS_ActionBar1.UndoVisible = True
+        '
+        'JS_GroupControl1
+        '
+        Me.JS_GroupControl1.AppearanceCaption.Font = New System.Drawing.Font("Tahoma", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.JS_GroupControl1.AppearanceCaption.Options.UseFont = True
+        Me.JS_GroupControl1.CaptionImageOptions.Image = CType(resources.GetObject("JS_GroupControl1.CaptionImageOptions.Image"), System.Drawing.Image)
+        Me.JS_GroupControl1.Controls.Add(Me.tabList)
+        ButtonImageOptions1.Image = CType(resources.GetObject("ButtonImageOptions1.Image"), System.Drawing.Image)
+        ButtonImageOptions1.Location = DevExpress.XtraEditors.ButtonPanel.ImageLocation.BeforeText
+        ButtonImageOptions2.Image = CType(resources.GetObject("ButtonImageOptions2.Image"), System.Drawing.Image)
+        Me.JS_GroupControl1.CustomHeaderButtons.AddRange(New DevExpress.XtraEditors.ButtonPanel.IBaseButton() {New DevExpress.XtraEditors.ButtonsPanelControl.GroupBoxButton("Tình trạng", False, ButtonImageOptions1, DevExpress.XtraBars.Docking2010.ButtonStyle.PushButton, "Tình trạng chứng từ", -1, True, Nothing, True, False, True, "Status", -1), New DevExpress.XtraEditors.ButtonsPanelControl.GroupBoxButton("Task", False, ButtonImageOptions2, DevExpress.XtraBars.Docking2010.ButtonStyle.PushButton, "Task & Log", -1, True, Nothing, True, False, True, "Task", -1)})
+        Me.JS_GroupControl1.CustomHeaderButtonsLocation = DevExpress.Utils.GroupElementLocation.BeforeText
+        Me.JS_GroupControl1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.JS_GroupControl1.IsCanEdit = False
+        Me.JS_GroupControl1.Location = New System.Drawing.Point(1, 1)
+        Me.JS_GroupControl1.Margin = New System.Windows.Forms.Padding(0)
+        Me.JS_GroupControl1.Name = "JS_GroupControl1"
+        Me.JS_GroupControl1.Padding = New System.Windows.Forms.Padding(1)
+        Me.JS_GroupControl1.Size = New System.Drawing.Size(1082, 521)
+        Me.JS_GroupControl1.TabIndex = 0
+        Me.JS_GroupControl1.Text = "PHIẾU KIỂM HÀNG"
+        Me.JS_GroupControl1.Text1 = Nothing
+        Me.JS_GroupControl1.Text2 = Nothing
+        Me.JS_GroupControl1.Value = CType(0, Byte)
+        '
+        'tabList
+        '
+        Me.tabList.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
+        Me.tabList.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.tabList.Location = New System.Drawing.Point(3, 31)
+        Me.tabList.Margin = New System.Windows.Forms.Padding(0)
+        Me.tabList.Name = "tabList"
+        Me.tabList.SelectedTabPage = Me.pageList
+        Me.tabList.Size = New System.Drawing.Size(1076, 487)
+        Me.tabList.TabIndex = 0
+        Me.tabList.TabPages.AddRange(New DevExpress.XtraTab.XtraTabPage() {Me.pageList, Me.pageDoc})
+        '
+        'pageList
+        '
+        Me.pageList.Controls.Add(Me.SplitContainerControl1)
+        Me.pageList.Name = "pageList"
+        Me.pageList.Padding = New System.Windows.Forms.Padding(1)
+        Me.pageList.Size = New System.Drawing.Size(1070, 458)
+        Me.pageList.Text = "Danh sách"
+        Me.pageList.Text1 = Nothing
+        Me.pageList.Text2 = Nothing
+        '
+        'SplitContainerControl1
+        '
+        Me.SplitContainerControl1.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.SplitContainerControl1.Appearance.Options.UseFont = True
+        Me.SplitContainerControl1.AppearanceCaption.Font = New System.Drawing.Font("Tahoma", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.SplitContainerControl1.AppearanceCaption.Options.UseFont = True
+        Me.SplitContainerControl1.CaptionImageOptions.Image = CType(resources.GetObject("SplitContainerControl1.CaptionImageOptions.Image"), System.Drawing.Image)
+        Me.SplitContainerControl1.CaptionImageOptions.Location = DevExpress.Utils.GroupElementLocation.AfterText
+        Me.SplitContainerControl1.CollapsePanel = DevExpress.XtraEditors.SplitCollapsePanel.Panel2
+        Me.SplitContainerControl1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.SplitContainerControl1.FixedPanel = DevExpress.XtraEditors.SplitFixedPanel.Panel2
+        Me.SplitContainerControl1.InvertTouchScroll = True
+        Me.SplitContainerControl1.Location = New System.Drawing.Point(1, 1)
+        Me.SplitContainerControl1.Name = "SplitContainerControl1"
+        Me.SplitContainerControl1.Panel1.Controls.Add(Me.dgcList)
+        Me.SplitContainerControl1.Panel1.Text = "Panel1"
+        Me.SplitContainerControl1.Panel2.Controls.Add(Me.JS_FindBar1)
+        Me.SplitContainerControl1.Panel2.Text = "Panel2"
+        Me.SplitContainerControl1.Size = New System.Drawing.Size(1068, 456)
+        Me.SplitContainerControl1.SplitterPosition = 260
+        Me.SplitContainerControl1.TabIndex = 0
+        Me.SplitContainerControl1.Text1 = Nothing
+        Me.SplitContainerControl1.Text2 = Nothing
+        '
+        'dgcList
+        '
+        Me.dgcList.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.dgcList.Location = New System.Drawing.Point(0, 0)
+        Me.dgcList.MainView = Me.dgvList
+        Me.dgcList.Margin = New System.Windows.Forms.Padding(0)
+        Me.dgcList.Name = "dgcList"
+        Me.dgcList.Size = New System.Drawing.Size(803, 456)
+        Me.dgcList.TabIndex = 0
+        Me.dgcList.ViewCollection.AddRange(New DevExpress.XtraGrid.Views.Base.BaseView() {Me.dgvList})
+        '
+        'dgvList
+        '
+        Me.dgvList.CheckSelection = Nothing
+        Me.dgvList.ColumnCheck = CType(resources.GetObject("dgvList.ColumnCheck"), System.Collections.ObjectModel.Collection(Of String))
+        Me.dgvList.GridControl = Me.dgcList
+        Me.dgvList.GridID = Nothing
+        Me.dgvList.IsCopyRight = False
+        Me.dgvList.IsCustomSelection = False
+        Me.dgvList.IsEnterFocus = False
+        Me.dgvList.IsRowHeader = True
+        Me.dgvList.MenuID = ""
+        Me.dgvList.MouseMoving = False
+        Me.dgvList.Name = "dgvList"
+        Me.dgvList.SetFocusCol = 0
+        '
+        'JS_FindBar1
+        '
+        Me.JS_FindBar1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.JS_FindBar1.IsCustomImp = False
+        Me.JS_FindBar1.Location = New System.Drawing.Point(0, 0)
+        Me.JS_FindBar1.Margin = New System.Windows.Forms.Padding(0)
+        Me.JS_FindBar1.Name = "JS_FindBar1"
+        Me.JS_FindBar1.SelectedVisible = False
+        Me.JS_FindBar1.Size = New System.Drawing.Size(260, 456)
+        Me.JS_FindBar1.TabIndex = 0
+        '
+        'pageDoc
+        '
+        Me.pageDoc.Controls.Add(Me.tabDetail)
+        Me.pageDoc.Controls.Add(Me.tabCommon)
+        Me.pageDoc.ImeMode = System.Windows.Forms.ImeMode.NoControl
+        Me.pageDoc.Name = "pageDoc"
+        Me.pageDoc.Padding = New System.Windows.Forms.Padding(1)
+        Me.pageDoc.Size = New System.Drawing.Size(1070, 458)
+        Me.pageDoc.Text = "Chứng từ"
+        Me.pageDoc.Text1 = Nothing
+        Me.pageDoc.Text2 = Nothing
+        '
+        'tabDetail
+        '
+        Me.tabDetail.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
+        EditorButtonImageOptions1.Image = CType(resources.GetObject("EditorButtonImageOptions1.Image"), System.Drawing.Image)
+        EditorButtonImageOptions1.Location = DevExpress.XtraEditors.ImageLocation.MiddleLeft
+        EditorButtonImageOptions2.Image = CType(resources.GetObject("EditorButtonImageOptions2.Image"), System.Drawing.Image)
+        EditorButtonImageOptions2.Location = DevExpress.XtraEditors.ImageLocation.MiddleLeft
+        Me.tabDetail.CustomHeaderButtons.AddRange(New DevExpress.XtraTab.Buttons.CustomHeaderButton() {New DevExpress.XtraTab.Buttons.CustomHeaderButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Glyph, "Chi tiết lỗi", -1, True, True, EditorButtonImageOptions1, SerializableAppearanceObject1, "Load mặt hàng để nhập chi tiết lỗi", "Detail", Nothing), New DevExpress.XtraTab.Buttons.CustomHeaderButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Glyph, "Tiện ích", -1, True, True, EditorButtonImageOptions2, SerializableAppearanceObject2, "", "Tool", Nothing)})
+        Me.tabDetail.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.tabDetail.Location = New System.Drawing.Point(1, 141)
+        Me.tabDetail.Margin = New System.Windows.Forms.Padding(0)
+        Me.tabDetail.MultiLine = DevExpress.Utils.DefaultBoolean.[False]
+        Me.tabDetail.Name = "tabDetail"
+        Me.tabDetail.SelectedTabPage = Me.pageItem
+        Me.tabDetail.Size = New System.Drawing.Size(1068, 316)
+        Me.tabDetail.TabIndex = 1
+        Me.tabDetail.TabPages.AddRange(New DevExpress.XtraTab.XtraTabPage() {Me.pageItem, Me.pageDetail})
+        '
+        'pageItem
+        '
+        Me.pageItem.Controls.Add(Me.dgcItem)
+        Me.pageItem.Controls.Add(Me.flpTools)
+        Me.pageItem.Margin = New System.Windows.Forms.Padding(0)
+        Me.pageItem.Name = "pageItem"
+        Me.pageItem.Padding = New System.Windows.Forms.Padding(1)
+        Me.pageItem.Size = New System.Drawing.Size(1062, 287)
+        Me.pageItem.Text = "Hàng kiểm tra"
+        Me.pageItem.Text1 = Nothing
+        Me.pageItem.Text2 = Nothing
+        '
+        'dgcItem
+        '
+        Me.dgcItem.Location = New System.Drawing.Point(706, 35)
+        Me.dgcItem.MainView = Me.dgvItem
+        Me.dgcItem.Name = "dgcItem"
+        Me.dgcItem.Size = New System.Drawing.Size(352, 200)
+        Me.dgcItem.TabIndex = 2
+        Me.dgcItem.ViewCollection.AddRange(New DevExpress.XtraGrid.Views.Base.BaseView() {Me.dgvItem})
+        '
+        'dgvItem
+        '
+        Me.dgvItem.CheckSelection = Nothing
+        Me.dgvItem.ColumnCheck = CType(resources.GetObject("dgvItem.ColumnCheck"), System.Collections.ObjectModel.Collection(Of String))
+        Me.dgvItem.GridControl = Me.dgcItem
+        Me.dgvItem.GridID = Nothing
+        Me.dgvItem.IsCopyRight = False
+        Me.dgvItem.IsCustomSelection = False
+        Me.dgvItem.IsEnterFocus = False
+        Me.dgvItem.IsRowHeader = True
+        Me.dgvItem.MenuID = ""
+        Me.dgvItem.MouseMoving = False
+        Me.dgvItem.Name = "dgvItem"
+        Me.dgvItem.SetFocusCol = 0
+        '
+        'flpTools
+        '
+        Me.flpTools.Controls.Add(Me.grbTool)
+        Me.flpTools.Controls.Add(Me.grbBarcode)
+        Me.flpTools.Location = New System.Drawing.Point(323, 21)
+        Me.flpTools.Name = "flpTools"
+        Me.flpTools.Options.AnchorType = DevExpress.Utils.Win.PopupToolWindowAnchor.Bottom
+        Me.flpTools.Options.AnimationType = DevExpress.Utils.Win.PopupToolWindowAnimation.None
+        Me.flpTools.Options.CloseOnHidingOwner = False
+        Me.flpTools.OptionsBeakPanel.CloseOnOuterClick = False
+        Me.flpTools.OwnerControl = Me.pageItem
+        Me.flpTools.Size = New System.Drawing.Size(200, 241)
+        Me.flpTools.TabIndex = 1
+        '
+        'grbTool
+        '
+        Me.grbTool.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.grbTool.IsCanEdit = False
+        Me.grbTool.Location = New System.Drawing.Point(0, 133)
+        Me.grbTool.Name = "grbTool"
+        Me.grbTool.Size = New System.Drawing.Size(200, 108)
+        Me.grbTool.TabIndex = 1
+        Me.grbTool.Text = "Tiện ích"
+        Me.grbTool.Text1 = Nothing
+        Me.grbTool.Text2 = Nothing
+        Me.grbTool.Value = CType(0, Byte)
+        '
+        'grbBarcode
+        '
+        Me.grbBarcode.Controls.Add(Me.txtEntryID)
+        Me.grbBarcode.Controls.Add(Me.lblIRSID)
+        Me.grbBarcode.Controls.Add(Me.btnEntryID)
+        Me.grbBarcode.Dock = System.Windows.Forms.DockStyle.Top
+        Me.grbBarcode.IsCanEdit = False
+        Me.grbBarcode.Location = New System.Drawing.Point(0, 0)
+        Me.grbBarcode.Name = "grbBarcode"
+        Me.grbBarcode.Size = New System.Drawing.Size(200, 133)
+        Me.grbBarcode.TabIndex = 0
+        Me.grbBarcode.Text = "Thừa hưởng dữ liệu"
+        Me.grbBarcode.Text1 = Nothing
+        Me.grbBarcode.Text2 = Nothing
+        Me.grbBarcode.Value = CType(0, Byte)
+        '
+        'txtEntryID
+        '
+        Me.txtEntryID.Location = New System.Drawing.Point(14, 48)
+        Me.txtEntryID.Name = "txtEntryID"
+        Me.txtEntryID.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton()})
+        Me.txtEntryID.Size = New System.Drawing.Size(150, 20)
+        Me.txtEntryID.TabIndex = 6
+        '
+        'lblIRSID
+        '
+        Me.lblIRSID.Location = New System.Drawing.Point(14, 30)
+        Me.lblIRSID.Name = "lblIRSID"
+        Me.lblIRSID.Size = New System.Drawing.Size(127, 14)
+        Me.lblIRSID.TabIndex = 4
+        Me.lblIRSID.Text = "Chứng từ thừa hưởng:"
+        Me.lblIRSID.Text1 = Nothing
+        Me.lblIRSID.Text2 = Nothing
+        '
+        'btnEntryID
+        '
+        Me.btnEntryID.DropDownArrowStyle = DevExpress.XtraEditors.DropDownArrowStyle.Show
+        Me.btnEntryID.ImageOptions.Image = CType(resources.GetObject("btnEntryID.ImageOptions.Image"), System.Drawing.Image)
+        Me.btnEntryID.ImageOptions.Location = DevExpress.XtraEditors.ImageLocation.MiddleRight
+        Me.btnEntryID.IsCanEdit = False
+        Me.btnEntryID.Location = New System.Drawing.Point(167, 48)
+        Me.btnEntryID.MenuStrip = Nothing
+        Me.btnEntryID.Name = "btnEntryID"
+        Me.btnEntryID.Size = New System.Drawing.Size(20, 20)
+        Me.btnEntryID.TabIndex = 5
+        Me.btnEntryID.Text1 = Nothing
+        Me.btnEntryID.Text2 = Nothing
+        '
+        'pageDetail
+        '
+        Me.pageDetail.Controls.Add(Me.dgcDetail)
+        Me.pageDetail.Name = "pageDetail"
+        Me.pageDetail.Size = New System.Drawing.Size(1062, 287)
+        Me.pageDetail.Text = "Chi tiết lỗi"
+        Me.pageDetail.Text1 = Nothing
+        Me.pageDetail.Text2 = Nothing
+        '
+        'dgcDetail
+        '
+        Me.dgcDetail.Location = New System.Drawing.Point(659, 40)
+        Me.dgcDetail.MainView = Me.dgvDetail
+        Me.dgcDetail.Name = "dgcDetail"
+        Me.dgcDetail.Size = New System.Drawing.Size(400, 200)
+        Me.dgcDetail.TabIndex = 3
+        Me.dgcDetail.ViewCollection.AddRange(New DevExpress.XtraGrid.Views.Base.BaseView() {Me.dgvDetail})
+        '
+        'dgvDetail
+        '
+        Me.dgvDetail.CheckSelection = Nothing
+        Me.dgvDetail.ColumnCheck = CType(resources.GetObject("dgvDetail.ColumnCheck"), System.Collections.ObjectModel.Collection(Of String))
+        Me.dgvDetail.GridControl = Me.dgcDetail
+        Me.dgvDetail.GridID = Nothing
+        Me.dgvDetail.IsCopyRight = False
+        Me.dgvDetail.IsCustomSelection = False
+        Me.dgvDetail.IsEnterFocus = False
+        Me.dgvDetail.IsRowHeader = True
+        Me.dgvDetail.MenuID = ""
+        Me.dgvDetail.MouseMoving = False
+        Me.dgvDetail.Name = "dgvDetail"
+        Me.dgvDetail.SetFocusCol = 0
+        '
+        'tabCommon
+        '
+        Me.tabCommon.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
+        Me.tabCommon.Dock = System.Windows.Forms.DockStyle.Top
+        Me.tabCommon.Location = New System.Drawing.Point(1, 1)
+        Me.tabCommon.Margin = New System.Windows.Forms.Padding(0)
+        Me.tabCommon.MultiLine = DevExpress.Utils.DefaultBoolean.[False]
+        Me.tabCommon.Name = "tabCommon"
+        Me.tabCommon.RightToLeftLayout = DevExpress.Utils.DefaultBoolean.[False]
+        Me.tabCommon.SelectedTabPage = Me.pageGeneral
+        Me.tabCommon.Size = New System.Drawing.Size(1068, 140)
+        Me.tabCommon.TabIndex = 0
+        Me.tabCommon.TabPages.AddRange(New DevExpress.XtraTab.XtraTabPage() {Me.pageGeneral})
+        '
+        'pageGeneral
+        '
+        Me.pageGeneral.AutoScroll = True
+        Me.pageGeneral.Controls.Add(Me.cmbQCmodeID)
+        Me.pageGeneral.Controls.Add(Me.cmbStaffID)
+        Me.pageGeneral.Controls.Add(Me.JS_Label2)
+        Me.pageGeneral.Controls.Add(Me.cmbStandardID)
+        Me.pageGeneral.Controls.Add(Me.JS_Label1)
+        Me.pageGeneral.Controls.Add(Me.cmbObjectID)
+        Me.pageGeneral.Controls.Add(Me.LabelControl10)
+        Me.pageGeneral.Controls.Add(Me.cmbTransRS)
+        Me.pageGeneral.Controls.Add(Me.LabelControl1)
+        Me.pageGeneral.Controls.Add(Me.txtiAppName)
+        Me.pageGeneral.Controls.Add(Me.btnAutoID)
+        Me.pageGeneral.Controls.Add(Me.txtMRowID)
+        Me.pageGeneral.Controls.Add(Me.cldCheckDate)
+        Me.pageGeneral.Controls.Add(Me.LabelControl9)
+        Me.pageGeneral.Controls.Add(Me.txtiClosedName)
+        Me.pageGeneral.Controls.Add(Me.cmbiClosed)
+        Me.pageGeneral.Controls.Add(Me.LabelControl8)
+        Me.pageGeneral.Controls.Add(Me.LabelControl7)
+        Me.pageGeneral.Controls.Add(Me.cmbiApp)
+        Me.pageGeneral.Controls.Add(Me.cmbBranchID)
+        Me.pageGeneral.Controls.Add(Me.LabelControl4)
+        Me.pageGeneral.Controls.Add(Me.txtMemo1)
+        Me.pageGeneral.Controls.Add(Me.txtMemo2)
+        Me.pageGeneral.Controls.Add(Me.LabelControl2)
+        Me.pageGeneral.Controls.Add(Me.txtCheckID)
+        Me.pageGeneral.Controls.Add(Me.lbProjectID)
+        Me.pageGeneral.Margin = New System.Windows.Forms.Padding(0)
+        Me.pageGeneral.Name = "pageGeneral"
+        Me.pageGeneral.Padding = New System.Windows.Forms.Padding(1)
+        Me.pageGeneral.Size = New System.Drawing.Size(1062, 111)
+        Me.pageGeneral.Text = "Thông tin chung"
+        Me.pageGeneral.Text1 = Nothing
+        Me.pageGeneral.Text2 = Nothing
+        '
+        'cmbQCmodeID
+        '
+        Me.cmbQCmodeID.ComboID = Nothing
+        Me.cmbQCmodeID.DataSource = Nothing
+        Me.cmbQCmodeID.EditValue = ""
+        Me.cmbQCmodeID.EnterMoveNextControl = True
+        Me.cmbQCmodeID.IsCanEdit = True
+        Me.cmbQCmodeID.IsMenuHide = False
+        Me.cmbQCmodeID.Location = New System.Drawing.Point(745, 79)
+        Me.cmbQCmodeID.MenuID = ""
+        Me.cmbQCmodeID.Name = "cmbQCmodeID"
+        Me.cmbQCmodeID.Properties.AllowDropDownWhenReadOnly = DevExpress.Utils.DefaultBoolean.[True]
+        Me.cmbQCmodeID.Properties.AllowNullInput = DevExpress.Utils.DefaultBoolean.[True]
+        Me.cmbQCmodeID.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
+        Me.cmbQCmodeID.Properties.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
+        Me.cmbQCmodeID.Properties.MaxLength = 5
+        Me.cmbQCmodeID.Properties.NullText = ""
+        Me.cmbQCmodeID.Size = New System.Drawing.Size(70, 20)
+        Me.cmbQCmodeID.TabIndex = 25
+        '
+        'cmbStaffID
+        '
+        Me.cmbStaffID.ComboID = Nothing
+        Me.cmbStaffID.DataSource = Nothing
+        Me.cmbStaffID.EditValue = ""
+        Me.cmbStaffID.EnterMoveNextControl = True
+        Me.cmbStaffID.IsCanEdit = True
+        Me.cmbStaffID.IsMenuHide = False
+        Me.cmbStaffID.Location = New System.Drawing.Point(414, 33)
+        Me.cmbStaffID.MenuID = ""
+        Me.cmbStaffID.Name = "cmbStaffID"
+        Me.cmbStaffID.Properties.AllowDropDownWhenReadOnly = DevExpress.Utils.DefaultBoolean.[True]
+        Me.cmbStaffID.Properties.AllowNullInput = DevExpress.Utils.DefaultBoolean.[True]
+        Me.cmbStaffID.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
+        Me.cmbStaffID.Properties.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
+        Me.cmbStaffID.Properties.MaxLength = 20
+        Me.cmbStaffID.Properties.NullText = ""
+        Me.cmbStaffID.Size = New System.Drawing.Size(110, 20)
+        Me.cmbStaffID.TabIndex = 10
+        '
+        'JS_Label2
+        '
+        Me.JS_Label2.Location = New System.Drawing.Point(252, 36)
+        Me.JS_Label2.Name = "JS_Label2"
+        Me.JS_Label2.Size = New System.Drawing.Size(118, 14)
+        Me.JS_Label2.TabIndex = 9
+        Me.JS_Label2.Text = "Nhân viên kiểm hàng:"
+        Me.JS_Label2.Text1 = Nothing
+        Me.JS_Label2.Text2 = Nothing
+        '
+        'cmbStandardID
+        '
+        Me.cmbStandardID.ComboID = Nothing
+        Me.cmbStandardID.DataSource = Nothing
+        Me.cmbStandardID.EditValue = ""
+        Me.cmbStandardID.EnterMoveNextControl = True
+        Me.cmbStandardID.IsCanEdit = True
+        Me.cmbStandardID.IsMenuHide = False
+        Me.cmbStandardID.Location = New System.Drawing.Point(689, 56)
+        Me.cmbStandardID.MenuID = ""
+        Me.cmbStandardID.Name = "cmbStandardID"
+        Me.cmbStandardID.Properties.AllowDropDownWhenReadOnly = DevExpress.Utils.DefaultBoolean.[True]
+        Me.cmbStandardID.Properties.AllowNullInput = DevExpress.Utils.DefaultBoolean.[True]
+        Me.cmbStandardID.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
+        Me.cmbStandardID.Properties.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
+        Me.cmbStandardID.Properties.MaxLength = 5
+        Me.cmbStandardID.Properties.NullText = ""
+        Me.cmbStandardID.Size = New System.Drawing.Size(126, 20)
+        Me.cmbStandardID.TabIndex = 21
+        '
+        'JS_Label1
+        '
+        Me.JS_Label1.Location = New System.Drawing.Point(537, 59)
+        Me.JS_Label1.Name = "JS_Label1"
+        Me.JS_Label1.Size = New System.Drawing.Size(125, 14)
+        Me.JS_Label1.TabIndex = 20
+        Me.JS_Label1.Text = "Tiêu chuẩn kiểm hàng:"
+        Me.JS_Label1.Text1 = Nothing
+        Me.JS_Label1.Text2 = Nothing
+        '
+        'cmbObjectID
+        '
+        Me.cmbObjectID.ComboID = Nothing
+        Me.cmbObjectID.DataSource = Nothing
+        Me.cmbObjectID.EditValue = ""
+        Me.cmbObjectID.Enabled = False
+        Me.cmbObjectID.EnterMoveNextControl = True
+        Me.cmbObjectID.IsCanEdit = False
+        Me.cmbObjectID.IsMenuHide = False
+        Me.cmbObjectID.Location = New System.Drawing.Point(103, 33)
+        Me.cmbObjectID.MenuID = ""
+        Me.cmbObjectID.Name = "cmbObjectID"
+        Me.cmbObjectID.Properties.AllowDropDownWhenReadOnly = DevExpress.Utils.DefaultBoolean.[True]
+        Me.cmbObjectID.Properties.AllowNullInput = DevExpress.Utils.DefaultBoolean.[True]
+        Me.cmbObjectID.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
+        Me.cmbObjectID.Properties.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
+        Me.cmbObjectID.Properties.MaxLength = 20
+        Me.cmbObjectID.Properties.NullText = ""
+        Me.cmbObjectID.Size = New System.Drawing.Size(120, 20)
+        Me.cmbObjectID.TabIndex = 8
+        '
+        'LabelControl10
+        '
+        Me.LabelControl10.Location = New System.Drawing.Point(14, 36)
+        Me.LabelControl10.Name = "LabelControl10"
+        Me.LabelControl10.Size = New System.Drawing.Size(59, 14)
+        Me.LabelControl10.TabIndex = 7
+        Me.LabelControl10.Text = "Đối tượng:"
+        Me.LabelControl10.Text1 = Nothing
+        Me.LabelControl10.Text2 = Nothing
+        '
+        'cmbTransRS
+        '
+        Me.cmbTransRS.ComboID = Nothing
+        Me.cmbTransRS.DataSource = Nothing
+        Me.cmbTransRS.EditValue = ""
+        Me.cmbTransRS.EnterMoveNextControl = True
+        Me.cmbTransRS.IsCanEdit = True
+        Me.cmbTransRS.IsMenuHide = False
+        Me.cmbTransRS.Location = New System.Drawing.Point(689, 79)
+        Me.cmbTransRS.MenuID = ""
+        Me.cmbTransRS.Name = "cmbTransRS"
+        Me.cmbTransRS.Properties.AllowDropDownWhenReadOnly = DevExpress.Utils.DefaultBoolean.[True]
+        Me.cmbTransRS.Properties.AllowNullInput = DevExpress.Utils.DefaultBoolean.[True]
+        Me.cmbTransRS.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
+        Me.cmbTransRS.Properties.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
+        Me.cmbTransRS.Properties.MaxLength = 5
+        Me.cmbTransRS.Properties.NullText = ""
+        Me.cmbTransRS.Size = New System.Drawing.Size(50, 20)
+        Me.cmbTransRS.TabIndex = 23
+        '
+        'LabelControl1
+        '
+        Me.LabelControl1.Location = New System.Drawing.Point(537, 82)
+        Me.LabelControl1.Name = "LabelControl1"
+        Me.LabelControl1.Size = New System.Drawing.Size(143, 14)
+        Me.LabelControl1.TabIndex = 22
+        Me.LabelControl1.Text = "Kiểm hàng cho nghiệp vụ:"
+        Me.LabelControl1.Text1 = Nothing
+        Me.LabelControl1.Text2 = Nothing
+        '
+        'txtiAppName
+        '
+        Me.txtiAppName.EditValue = ""
+        Me.txtiAppName.Enabled = False
+        Me.txtiAppName.EnterMoveNextControl = True
+        Me.txtiAppName.IsASCII = False
+        Me.txtiAppName.IsCanEdit = False
+        Me.txtiAppName.Location = New System.Drawing.Point(689, 10)
+        Me.txtiAppName.Name = "txtiAppName"
+        Me.txtiAppName.Properties.MaxLength = 200
+        Me.txtiAppName.Size = New System.Drawing.Size(126, 20)
+        Me.txtiAppName.TabIndex = 16
+        '
+        'btnAutoID
+        '
+        Me.btnAutoID.DropDownArrowStyle = DevExpress.XtraEditors.DropDownArrowStyle.Show
+        Me.btnAutoID.ImageOptions.Image = CType(resources.GetObject("btnAutoID.ImageOptions.Image"), System.Drawing.Image)
+        Me.btnAutoID.ImageOptions.Location = DevExpress.XtraEditors.ImageLocation.MiddleRight
+        Me.btnAutoID.IsCanEdit = False
+        Me.btnAutoID.Location = New System.Drawing.Point(226, 10)
+        Me.btnAutoID.MenuStrip = Nothing
+        Me.btnAutoID.Name = "btnAutoID"
+        Me.btnAutoID.Size = New System.Drawing.Size(20, 20)
+        Me.btnAutoID.TabIndex = 2
+        Me.btnAutoID.TabStop = False
+        Me.btnAutoID.Text1 = Nothing
+        Me.btnAutoID.Text2 = Nothing
+        '
+        'txtMRowID
+        '
+        Me.txtMRowID.EditValue = ""
+        Me.txtMRowID.Enabled = False
+        Me.txtMRowID.EnterMoveNextControl = True
+        Me.txtMRowID.IsASCII = False
+        Me.txtMRowID.IsCanEdit = False
+        Me.txtMRowID.Location = New System.Drawing.Point(14, 81)
+        Me.txtMRowID.Name = "txtMRowID"
+        Me.txtMRowID.Properties.MaxLength = 15
+        Me.txtMRowID.Properties.ReadOnly = True
+        Me.txtMRowID.Size = New System.Drawing.Size(30, 20)
+        Me.txtMRowID.TabIndex = 24
+        Me.txtMRowID.TabStop = False
+        '
+        'cldCheckDate
+        '
+        Me.cldCheckDate.EditValue = Nothing
+        Me.cldCheckDate.EnterMoveNextControl = True
+        Me.cldCheckDate.IsCanEdit = True
+        Me.cldCheckDate.Location = New System.Drawing.Point(320, 10)
+        Me.cldCheckDate.Name = "cldCheckDate"
+        Me.cldCheckDate.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
+        Me.cldCheckDate.Properties.CalendarTimeProperties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
+        Me.cldCheckDate.Size = New System.Drawing.Size(90, 20)
+        Me.cldCheckDate.TabIndex = 4
+        '
+        'LabelControl9
+        '
+        Me.LabelControl9.Location = New System.Drawing.Point(252, 13)
+        Me.LabelControl9.Name = "LabelControl9"
+        Me.LabelControl9.Size = New System.Drawing.Size(50, 14)
+        Me.LabelControl9.TabIndex = 3
+        Me.LabelControl9.Text = "Ngày lập:"
+        Me.LabelControl9.Text1 = Nothing
+        Me.LabelControl9.Text2 = Nothing
+        '
+        'txtiClosedName
+        '
+        Me.txtiClosedName.EditValue = ""
+        Me.txtiClosedName.Enabled = False
+        Me.txtiClosedName.EnterMoveNextControl = True
+        Me.txtiClosedName.IsASCII = False
+        Me.txtiClosedName.IsCanEdit = False
+        Me.txtiClosedName.Location = New System.Drawing.Point(689, 33)
+        Me.txtiClosedName.Name = "txtiClosedName"
+        Me.txtiClosedName.Properties.MaxLength = 200
+        Me.txtiClosedName.Size = New System.Drawing.Size(126, 20)
+        Me.txtiClosedName.TabIndex = 19
+        '
+        'cmbiClosed
+        '
+        Me.cmbiClosed.ComboID = Nothing
+        Me.cmbiClosed.DataSource = Nothing
+        Me.cmbiClosed.EditValue = ""
+        Me.cmbiClosed.Enabled = False
+        Me.cmbiClosed.EnterMoveNextControl = True
+        Me.cmbiClosed.IsCanEdit = False
+        Me.cmbiClosed.IsMenuHide = False
+        Me.cmbiClosed.Location = New System.Drawing.Point(637, 33)
+        Me.cmbiClosed.MenuID = ""
+        Me.cmbiClosed.Name = "cmbiClosed"
+        Me.cmbiClosed.Properties.AllowDropDownWhenReadOnly = DevExpress.Utils.DefaultBoolean.[True]
+        Me.cmbiClosed.Properties.AllowNullInput = DevExpress.Utils.DefaultBoolean.[True]
+        Me.cmbiClosed.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
+        Me.cmbiClosed.Properties.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
+        Me.cmbiClosed.Properties.NullText = ""
+        Me.cmbiClosed.Size = New System.Drawing.Size(50, 20)
+        Me.cmbiClosed.TabIndex = 18
+        '
+        'LabelControl8
+        '
+        Me.LabelControl8.Location = New System.Drawing.Point(537, 13)
+        Me.LabelControl8.Name = "LabelControl8"
+        Me.LabelControl8.Size = New System.Drawing.Size(91, 14)
+        Me.LabelControl8.TabIndex = 14
+        Me.LabelControl8.Text = "T.trạng x.duyệt:"
+        Me.LabelControl8.Text1 = Nothing
+        Me.LabelControl8.Text2 = Nothing
+        '
+        'LabelControl7
+        '
+        Me.LabelControl7.Location = New System.Drawing.Point(537, 36)
+        Me.LabelControl7.Name = "LabelControl7"
+        Me.LabelControl7.Size = New System.Drawing.Size(87, 14)
+        Me.LabelControl7.TabIndex = 17
+        Me.LabelControl7.Text = "Trạng thái c.từ:"
+        Me.LabelControl7.Text1 = Nothing
+        Me.LabelControl7.Text2 = Nothing
+        '
+        'cmbiApp
+        '
+        Me.cmbiApp.ComboID = Nothing
+        Me.cmbiApp.DataSource = Nothing
+        Me.cmbiApp.EditValue = ""
+        Me.cmbiApp.Enabled = False
+        Me.cmbiApp.EnterMoveNextControl = True
+        Me.cmbiApp.IsCanEdit = False
+        Me.cmbiApp.IsMenuHide = False
+        Me.cmbiApp.Location = New System.Drawing.Point(637, 10)
+        Me.cmbiApp.MenuID = ""
+        Me.cmbiApp.Name = "cmbiApp"
+        Me.cmbiApp.Properties.AllowDropDownWhenReadOnly = DevExpress.Utils.DefaultBoolean.[True]
+        Me.cmbiApp.Properties.AllowNullInput = DevExpress.Utils.DefaultBoolean.[True]
+        Me.cmbiApp.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
+        Me.cmbiApp.Properties.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
+        Me.cmbiApp.Properties.NullText = ""
+        Me.cmbiApp.Size = New System.Drawing.Size(50, 20)
+        Me.cmbiApp.TabIndex = 15
+        '
+        'cmbBranchID
+        '
+        Me.cmbBranchID.ComboID = Nothing
+        Me.cmbBranchID.DataSource = Nothing
+        Me.cmbBranchID.EditValue = ""
+        Me.cmbBranchID.EnterMoveNextControl = True
+        Me.cmbBranchID.IsCanEdit = True
+        Me.cmbBranchID.IsMenuHide = False
+        Me.cmbBranchID.Location = New System.Drawing.Point(458, 10)
+        Me.cmbBranchID.MenuID = ""
+        Me.cmbBranchID.Name = "cmbBranchID"
+        Me.cmbBranchID.Properties.AllowDropDownWhenReadOnly = DevExpress.Utils.DefaultBoolean.[True]
+        Me.cmbBranchID.Properties.AllowNullInput = DevExpress.Utils.DefaultBoolean.[True]
+        Me.cmbBranchID.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
+        Me.cmbBranchID.Properties.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
+        Me.cmbBranchID.Properties.MaxLength = 5
+        Me.cmbBranchID.Properties.NullText = ""
+        Me.cmbBranchID.Size = New System.Drawing.Size(66, 20)
+        Me.cmbBranchID.TabIndex = 6
+        '
+        'LabelControl4
+        '
+        Me.LabelControl4.Location = New System.Drawing.Point(414, 13)
+        Me.LabelControl4.Name = "LabelControl4"
+        Me.LabelControl4.Size = New System.Drawing.Size(38, 14)
+        Me.LabelControl4.TabIndex = 5
+        Me.LabelControl4.Text = "Đơn vị:"
+        Me.LabelControl4.Text1 = Nothing
+        Me.LabelControl4.Text2 = Nothing
+        '
+        'txtMemo1
+        '
+        Me.txtMemo1.EditValue = ""
+        Me.txtMemo1.EnterMoveNextControl = True
+        Me.txtMemo1.IsASCII = False
+        Me.txtMemo1.IsCanEdit = True
+        Me.txtMemo1.Location = New System.Drawing.Point(103, 56)
+        Me.txtMemo1.Name = "txtMemo1"
+        Me.txtMemo1.Properties.MaxLength = 250
+        Me.txtMemo1.Size = New System.Drawing.Size(421, 20)
+        Me.txtMemo1.TabIndex = 12
+        '
+        'txtMemo2
+        '
+        Me.txtMemo2.EditValue = ""
+        Me.txtMemo2.EnterMoveNextControl = True
+        Me.txtMemo2.IsASCII = False
+        Me.txtMemo2.IsCanEdit = True
+        Me.txtMemo2.Location = New System.Drawing.Point(103, 79)
+        Me.txtMemo2.Name = "txtMemo2"
+        Me.txtMemo2.Properties.MaxLength = 250
+        Me.txtMemo2.Size = New System.Drawing.Size(421, 20)
+        Me.txtMemo2.TabIndex = 13
+        '
+        'LabelControl2
+        '
+        Me.LabelControl2.Location = New System.Drawing.Point(14, 60)
+        Me.LabelControl2.Name = "LabelControl2"
+        Me.LabelControl2.Size = New System.Drawing.Size(49, 14)
+        Me.LabelControl2.TabIndex = 11
+        Me.LabelControl2.Text = "Diễn giải:"
+        Me.LabelControl2.Text1 = Nothing
+        Me.LabelControl2.Text2 = Nothing
+        '
+        'txtCheckID
+        '
+        Me.txtCheckID.EditValue = ""
+        Me.txtCheckID.EnterMoveNextControl = True
+        Me.txtCheckID.IsASCII = True
+        Me.txtCheckID.IsCanEdit = True
+        Me.txtCheckID.Location = New System.Drawing.Point(103, 10)
+        Me.txtCheckID.Name = "txtCheckID"
+        Me.txtCheckID.Properties.CharacterCasing = System.Windows.Forms.CharacterCasing.Upper
+        Me.txtCheckID.Properties.MaxLength = 15
+        Me.txtCheckID.Size = New System.Drawing.Size(120, 20)
+        Me.txtCheckID.TabIndex = 1
+        '
+        'lbProjectID
+        '
+        Me.lbProjectID.Location = New System.Drawing.Point(14, 13)
+        Me.lbProjectID.Name = "lbProjectID"
+        Me.lbProjectID.Size = New System.Drawing.Size(74, 14)
+        Me.lbProjectID.TabIndex = 0
+        Me.lbProjectID.Text = "Số chứng từ:"
+        Me.lbProjectID.Text1 = Nothing
+        Me.lbProjectID.Text2 = Nothing
+        '
+        'QC_frmCheck
+        '
+        Me.Appearance.Options.UseFont = True
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(7.0!, 14.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(1084, 561)
+        Me.Controls.Add(Me.JS_GroupControl1)
+        Me.Controls.Add(Me.JS_ActionBar1)
+        Me.Name = "QC_frmCheck"
+        Me.Padding = New System.Windows.Forms.Padding(1)
+        Me.Text = "Phiếu kiểm hàng"
+        CType(Me.JS_GroupControl1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.JS_GroupControl1.ResumeLayout(False)
+        CType(Me.tabList, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.tabList.ResumeLayout(False)
+        Me.pageList.ResumeLayout(False)
+        CType(Me.SplitContainerControl1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.SplitContainerControl1.ResumeLayout(False)
+        CType(Me.dgcList, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.dgvList, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.pageDoc.ResumeLayout(False)
+        CType(Me.tabDetail, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.tabDetail.ResumeLayout(False)
+        Me.pageItem.ResumeLayout(False)
+        CType(Me.dgcItem, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.dgvItem, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.flpTools, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.flpTools.ResumeLayout(False)
+        CType(Me.grbTool, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.grbBarcode, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.grbBarcode.ResumeLayout(False)
+        Me.grbBarcode.PerformLayout()
+        CType(Me.txtEntryID.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.pageDetail.ResumeLayout(False)
+        CType(Me.dgcDetail, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.dgvDetail, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.tabCommon, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.tabCommon.ResumeLayout(False)
+        Me.pageGeneral.ResumeLayout(False)
+        Me.pageGeneral.PerformLayout()
+        CType(Me.cmbQCmodeID.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.cmbStaffID.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.cmbStandardID.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.cmbObjectID.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.cmbTransRS.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.txtiAppName.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.txtMRowID.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.cldCheckDate.Properties.CalendarTimeProperties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.cldCheckDate.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.txtiClosedName.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.cmbiClosed.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.cmbiApp.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.cmbBranchID.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.txtMemo1.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.txtMemo2.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.txtCheckID.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+
+    End Sub
+
+    Friend WithEvents JS_ActionBar1 As Welvotro.Libs.JS_ActionBar
+    Friend WithEvents JS_GroupControl1 As Welvotro.Libs.JS_GroupControl
+    Friend WithEvents tabList As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents pageList As Welvotro.Libs.JS_XtraTabPage
+    Friend WithEvents SplitContainerControl1 As Welvotro.Libs.JS_SplitContainerControl
+    Friend WithEvents dgcList As Welvotro.Libs.JS_GridControl
+    Friend WithEvents dgvList As Welvotro.Libs.JS_GridView
+    Friend WithEvents JS_FindBar1 As Welvotro.Libs.JS_FindBar
+    Friend WithEvents pageDoc As Welvotro.Libs.JS_XtraTabPage
+    Friend WithEvents tabDetail As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents pageItem As Welvotro.Libs.JS_XtraTabPage
+    Friend WithEvents flpTools As DevExpress.Utils.FlyoutPanel
+    Friend WithEvents grbTool As Welvotro.Libs.JS_GroupControl
+    Friend WithEvents grbBarcode As Welvotro.Libs.JS_GroupControl
+    Friend WithEvents tabCommon As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents pageGeneral As Welvotro.Libs.JS_XtraTabPage
+    Friend WithEvents txtiAppName As Welvotro.Libs.JS_TextBox
+    Friend WithEvents btnAutoID As Welvotro.Libs.JS_Button
+    Friend WithEvents txtMRowID As Welvotro.Libs.JS_TextBox
+    Friend WithEvents cldCheckDate As Welvotro.Libs.JS_DateEdit
+    Friend WithEvents LabelControl9 As Welvotro.Libs.JS_Label
+    Friend WithEvents txtiClosedName As Welvotro.Libs.JS_TextBox
+    Friend WithEvents cmbiClosed As Welvotro.Libs.JS_Combo
+    Friend WithEvents LabelControl8 As Welvotro.Libs.JS_Label
+    Friend WithEvents LabelControl7 As Welvotro.Libs.JS_Label
+    Friend WithEvents cmbiApp As Welvotro.Libs.JS_Combo
+    Friend WithEvents cmbBranchID As Welvotro.Libs.JS_Combo
+    Friend WithEvents LabelControl4 As Welvotro.Libs.JS_Label
+    Friend WithEvents txtMemo1 As Welvotro.Libs.JS_TextBox
+    Friend WithEvents txtMemo2 As Welvotro.Libs.JS_TextBox
+    Friend WithEvents LabelControl2 As Welvotro.Libs.JS_Label
+    Friend WithEvents txtCheckID As Welvotro.Libs.JS_TextBox
+    Friend WithEvents lbProjectID As Welvotro.Libs.JS_Label
+    Friend WithEvents dgcItem As Welvotro.Libs.JS_GridControl
+    Friend WithEvents dgvItem As Welvotro.Libs.JS_GridView
+    Friend WithEvents cmbTransRS As Welvotro.Libs.JS_Combo
+    Friend WithEvents LabelControl1 As Welvotro.Libs.JS_Label
+    Friend WithEvents pageDetail As Welvotro.Libs.JS_XtraTabPage
+    Friend WithEvents dgcDetail As Welvotro.Libs.JS_GridControl
+    Friend WithEvents dgvDetail As Welvotro.Libs.JS_GridView
+    Friend WithEvents cmbObjectID As Welvotro.Libs.JS_Combo
+    Friend WithEvents LabelControl10 As Welvotro.Libs.JS_Label
+    Friend WithEvents cmbStaffID As Welvotro.Libs.JS_Combo
+    Friend WithEvents JS_Label2 As Welvotro.Libs.JS_Label
+    Friend WithEvents cmbStandardID As Welvotro.Libs.JS_Combo
+    Friend WithEvents JS_Label1 As Welvotro.Libs.JS_Label
+    Friend WithEvents cmbQCmodeID As Welvotro.Libs.JS_Combo
+    Friend WithEvents txtEntryID As DevExpress.XtraEditors.ButtonEdit
+    Friend WithEvents lblIRSID As Welvotro.Libs.JS_Label
+    Friend WithEvents btnEntryID As Welvotro.Libs.JS_Button
+End Class

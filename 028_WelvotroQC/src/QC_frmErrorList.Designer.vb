@@ -1,0 +1,429 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class QC_frmErrorList
+    Inherits Libs.JS_Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(QC_frmErrorList))
+        Me.SplitContainerControl1 = New Welvotro.Libs.JS_SplitContainerControl()
+        Me.dgvControl = New Welvotro.Libs.JS_GridControl()
+        Me.dgvView = New Welvotro.Libs.JS_GridView()
+        Me.JS_ActionBar1 = New Welvotro.Libs.JS_ActionBar()
+        Me.JS_PanelControl1 = New Welvotro.Libs.JS_PanelControl()
+        Me.cmbErrorLevelID = New Welvotro.Libs.JS_Combo()
+        Me.txtErrorLevelName = New Welvotro.Libs.JS_TextBox()
+        Me.JS_Label1 = New Welvotro.Libs.JS_Label()
+        Me.cmbErrorGrpID = New Welvotro.Libs.JS_Combo()
+        Me.LabelControl3 = New Welvotro.Libs.JS_Label()
+        Me.txtErrorGrpName = New Welvotro.Libs.JS_TextBox()
+        Me.btnID = New Welvotro.Libs.JS_Button()
+        Me.chkIsLocked = New Welvotro.Libs.JS_CheckBox()
+        Me.txtErrorName2 = New Welvotro.Libs.JS_TextBox()
+        Me.txtErrorName1 = New Welvotro.Libs.JS_TextBox()
+        Me.lbBankName = New Welvotro.Libs.JS_Label()
+        Me.txtErrorID = New Welvotro.Libs.JS_TextBox()
+        Me.JS_Label66 = New Welvotro.Libs.JS_Label()
+        Me.JS_FindBar1 = New Welvotro.Libs.JS_FindBar()
+        CType(Me.SplitContainerControl1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SplitContainerControl1.SuspendLayout()
+        CType(Me.dgvControl, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.dgvView, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.JS_PanelControl1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.JS_PanelControl1.SuspendLayout()
+        CType(Me.cmbErrorLevelID.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.txtErrorLevelName.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.cmbErrorGrpID.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.txtErrorGrpName.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.chkIsLocked.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.txtErrorName2.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.txtErrorName1.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.txtErrorID.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'SplitContainerControl1
+        '
+        Me.SplitContainerControl1.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.SplitContainerControl1.Appearance.Options.UseFont = True
+        Me.SplitContainerControl1.AppearanceCaption.Font = New System.Drawing.Font("Tahoma", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.SplitContainerControl1.AppearanceCaption.Options.UseFont = True
+        Me.SplitContainerControl1.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.[Default]
+        Me.SplitContainerControl1.CaptionImage = CType(resources.GetObject("SplitContainerControl1.CaptionImage"), System.Drawing.Image)
+        Me.SplitContainerControl1.CaptionImageLocation = DevExpress.Utils.GroupElementLocation.BeforeText
+        Me.SplitContainerControl1.CollapsePanel = DevExpress.XtraEditors.SplitCollapsePanel.Panel2
+        Me.SplitContainerControl1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.SplitContainerControl1.FixedPanel = DevExpress.XtraEditors.SplitFixedPanel.Panel2
+        Me.SplitContainerControl1.InvertTouchScroll = True
+        Me.SplitContainerControl1.Location = New System.Drawing.Point(3, 3)
+        Me.SplitContainerControl1.Name = "SplitContainerControl1"
+        '
+        'SplitContainerControl1.Panel1
+        '
+        Me.SplitContainerControl1.Panel1.Controls.Add(Me.dgvControl)
+        Me.SplitContainerControl1.Panel1.Controls.Add(Me.JS_ActionBar1)
+        Me.SplitContainerControl1.Panel1.Controls.Add(Me.JS_PanelControl1)
+        Me.SplitContainerControl1.Panel1.Text = "Panel1"
+        '
+        'SplitContainerControl1.Panel2
+        '
+        Me.SplitContainerControl1.Panel2.Controls.Add(Me.JS_FindBar1)
+        Me.SplitContainerControl1.Panel2.Text = "Panel2"
+        Me.SplitContainerControl1.ShowCaption = True
+        Me.SplitContainerControl1.Size = New System.Drawing.Size(1078, 555)
+        Me.SplitContainerControl1.SplitterPosition = 265
+        Me.SplitContainerControl1.TabIndex = 0
+        Me.SplitContainerControl1.Text = "DANH SÁCH MÃ LỖI"
+        Me.SplitContainerControl1.Text1 = Nothing
+        Me.SplitContainerControl1.Text2 = Nothing
+        '
+        'dgvControl
+        '
+        Me.dgvControl.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.dgvControl.Location = New System.Drawing.Point(0, 171)
+        Me.dgvControl.MainView = Me.dgvView
+        Me.dgvControl.Name = "dgvControl"
+        Me.dgvControl.Size = New System.Drawing.Size(804, 352)
+        Me.dgvControl.TabIndex = 2
+        Me.dgvControl.ViewCollection.AddRange(New DevExpress.XtraGrid.Views.Base.BaseView() {Me.dgvView})
+        '
+        'dgvView
+        '
+        Me.dgvView.ColumnCheck = CType(resources.GetObject("dgvView.ColumnCheck"), System.Collections.ObjectModel.Collection(Of String))
+        Me.dgvView.GridControl = Me.dgvControl
+        Me.dgvView.GridID = Nothing
+        Me.dgvView.IsCopyRight = False
+        Me.dgvView.MouseMoving = False
+        Me.dgvView.Name = "dgvView"
+        '
+        'JS_ActionBar1
+        '
+        Me.JS_ActionBar1.AddEnable = True
+        Me.JS_ActionBar1.AddImage = CType(resources.GetObject("JS_ActionBar1.AddImage"), System.Drawing.Image)
+        Me.JS_ActionBar1.AddText1 = "Thêm"
+        Me.JS_ActionBar1.AddText2 = "Add"
+        Me.JS_ActionBar1.AddVisible = True
+        Me.JS_ActionBar1.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.JS_ActionBar1.Appearance.Options.UseFont = True
+        Me.JS_ActionBar1.CloseEnable = True
+        Me.JS_ActionBar1.CloseImage = CType(resources.GetObject("JS_ActionBar1.CloseImage"), System.Drawing.Image)
+        Me.JS_ActionBar1.CloseText1 = "Đóng"
+        Me.JS_ActionBar1.CloseText2 = "Close"
+        Me.JS_ActionBar1.CloseVisible = True
+        Me.JS_ActionBar1.DataSource = Nothing
+        Me.JS_ActionBar1.DelEnable = True
+        Me.JS_ActionBar1.DelImage = CType(resources.GetObject("JS_ActionBar1.DelImage"), System.Drawing.Image)
+        Me.JS_ActionBar1.DelText1 = "Xóa"
+        Me.JS_ActionBar1.DelText2 = "Del"
+        Me.JS_ActionBar1.DelVisible = True
+        Me.JS_ActionBar1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.JS_ActionBar1.EditEnable = True
+        Me.JS_ActionBar1.EditImage = CType(resources.GetObject("JS_ActionBar1.EditImage"), System.Drawing.Image)
+        Me.JS_ActionBar1.EditText1 = "Sửa"
+        Me.JS_ActionBar1.EditText2 = "Edit"
+        Me.JS_ActionBar1.EditVisible = True
+        Me.JS_ActionBar1.IsAllow = False
+        Me.JS_ActionBar1.IsLockControl = True
+        Me.JS_ActionBar1.IsShowAlert = True
+        Me.JS_ActionBar1.Location = New System.Drawing.Point(0, 133)
+        Me.JS_ActionBar1.Name = "JS_ActionBar1"
+        Me.JS_ActionBar1.NaviEnable = True
+        Me.JS_ActionBar1.NaviVisible = True
+        Me.JS_ActionBar1.Position = -1
+        Me.JS_ActionBar1.PositionOld = 0
+        Me.JS_ActionBar1.PrintEnable = True
+        Me.JS_ActionBar1.PrintImage = CType(resources.GetObject("JS_ActionBar1.PrintImage"), System.Drawing.Image)
+        Me.JS_ActionBar1.PrintText1 = "Xem/In"
+        Me.JS_ActionBar1.PrintText2 = "Print"
+        Me.JS_ActionBar1.PrintVisible = True
+        Me.JS_ActionBar1.SaveEnable = True
+        Me.JS_ActionBar1.SaveImage = CType(resources.GetObject("JS_ActionBar1.SaveImage"), System.Drawing.Image)
+        Me.JS_ActionBar1.SaveText1 = "Lưu"
+        Me.JS_ActionBar1.SaveText2 = "Save"
+        Me.JS_ActionBar1.SaveVisible = True
+        Me.JS_ActionBar1.Size = New System.Drawing.Size(804, 38)
+        Me.JS_ActionBar1.TabIndex = 1
+        Me.JS_ActionBar1.UndoEnable = True
+        Me.JS_ActionBar1.UndoImage = CType(resources.GetObject("JS_ActionBar1.UndoImage"), System.Drawing.Image)
+        Me.JS_ActionBar1.UndoText1 = "Khôi phục"
+        Me.JS_ActionBar1.UndoText2 = "UnSave"
+        Me.JS_ActionBar1.UndoVisible = True
+        '
+        'JS_PanelControl1
+        '
+        Me.JS_PanelControl1.Controls.Add(Me.cmbErrorLevelID)
+        Me.JS_PanelControl1.Controls.Add(Me.txtErrorLevelName)
+        Me.JS_PanelControl1.Controls.Add(Me.JS_Label1)
+        Me.JS_PanelControl1.Controls.Add(Me.cmbErrorGrpID)
+        Me.JS_PanelControl1.Controls.Add(Me.LabelControl3)
+        Me.JS_PanelControl1.Controls.Add(Me.txtErrorGrpName)
+        Me.JS_PanelControl1.Controls.Add(Me.btnID)
+        Me.JS_PanelControl1.Controls.Add(Me.chkIsLocked)
+        Me.JS_PanelControl1.Controls.Add(Me.txtErrorName2)
+        Me.JS_PanelControl1.Controls.Add(Me.txtErrorName1)
+        Me.JS_PanelControl1.Controls.Add(Me.lbBankName)
+        Me.JS_PanelControl1.Controls.Add(Me.txtErrorID)
+        Me.JS_PanelControl1.Controls.Add(Me.JS_Label66)
+        Me.JS_PanelControl1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.JS_PanelControl1.IsCanEdit = False
+        Me.JS_PanelControl1.Location = New System.Drawing.Point(0, 0)
+        Me.JS_PanelControl1.Margin = New System.Windows.Forms.Padding(3, 3, 3, 10)
+        Me.JS_PanelControl1.Name = "JS_PanelControl1"
+        Me.JS_PanelControl1.Size = New System.Drawing.Size(804, 133)
+        Me.JS_PanelControl1.TabIndex = 0
+        Me.JS_PanelControl1.Value = CType(0, Byte)
+        '
+        'cmbErrorLevelID
+        '
+        Me.cmbErrorLevelID.ComboID = Nothing
+        Me.cmbErrorLevelID.DataSource = Nothing
+        Me.cmbErrorLevelID.EditValue = ""
+        Me.cmbErrorLevelID.EnterMoveNextControl = True
+        Me.cmbErrorLevelID.IsCanEdit = True
+        Me.cmbErrorLevelID.IsMenuHide = False
+        Me.cmbErrorLevelID.Location = New System.Drawing.Point(64, 102)
+        Me.cmbErrorLevelID.MenuID = ""
+        Me.cmbErrorLevelID.Name = "cmbErrorLevelID"
+        Me.cmbErrorLevelID.Properties.AllowDropDownWhenReadOnly = DevExpress.Utils.DefaultBoolean.[True]
+        Me.cmbErrorLevelID.Properties.AllowNullInput = DevExpress.Utils.DefaultBoolean.[True]
+        Me.cmbErrorLevelID.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
+        Me.cmbErrorLevelID.Properties.CharacterCasing = CharacterCasing.Upper
+        Me.cmbErrorLevelID.Properties.MaxLength = 10
+        Me.cmbErrorLevelID.Properties.NullText = ""
+        Me.cmbErrorLevelID.Size = New System.Drawing.Size(100, 20)
+        Me.cmbErrorLevelID.TabIndex = 11
+        '
+        'txtErrorLevelName
+        '
+        Me.txtErrorLevelName.EditValue = ""
+        Me.txtErrorLevelName.Enabled = False
+        Me.txtErrorLevelName.EnterMoveNextControl = True
+        Me.txtErrorLevelName.IsASCII = False
+        Me.txtErrorLevelName.IsCanEdit = False
+        Me.txtErrorLevelName.Location = New System.Drawing.Point(170, 102)
+        Me.txtErrorLevelName.Name = "txtErrorLevelName"
+        Me.txtErrorLevelName.Size = New System.Drawing.Size(294, 20)
+        Me.txtErrorLevelName.TabIndex = 12
+        '
+        'JS_Label1
+        '
+        Me.JS_Label1.Location = New System.Drawing.Point(15, 105)
+        Me.JS_Label1.Name = "JS_Label1"
+        Me.JS_Label1.Size = New System.Drawing.Size(45, 14)
+        Me.JS_Label1.TabIndex = 10
+        Me.JS_Label1.Text = "Mức độ:"
+        Me.JS_Label1.Text1 = Nothing
+        Me.JS_Label1.Text2 = Nothing
+        '
+        'cmbErrorGrpID
+        '
+        Me.cmbErrorGrpID.ComboID = Nothing
+        Me.cmbErrorGrpID.DataSource = Nothing
+        Me.cmbErrorGrpID.EditValue = ""
+        Me.cmbErrorGrpID.EnterMoveNextControl = True
+        Me.cmbErrorGrpID.IsCanEdit = True
+        Me.cmbErrorGrpID.IsMenuHide = False
+        Me.cmbErrorGrpID.Location = New System.Drawing.Point(64, 79)
+        Me.cmbErrorGrpID.MenuID = ""
+        Me.cmbErrorGrpID.Name = "cmbErrorGrpID"
+        Me.cmbErrorGrpID.Properties.AllowDropDownWhenReadOnly = DevExpress.Utils.DefaultBoolean.[True]
+        Me.cmbErrorGrpID.Properties.AllowNullInput = DevExpress.Utils.DefaultBoolean.[True]
+        Me.cmbErrorGrpID.Properties.Buttons.AddRange(New DevExpress.XtraEditors.Controls.EditorButton() {New DevExpress.XtraEditors.Controls.EditorButton(DevExpress.XtraEditors.Controls.ButtonPredefines.Combo)})
+        Me.cmbErrorGrpID.Properties.CharacterCasing = CharacterCasing.Upper
+        Me.cmbErrorGrpID.Properties.MaxLength = 10
+        Me.cmbErrorGrpID.Properties.NullText = ""
+        Me.cmbErrorGrpID.Size = New System.Drawing.Size(100, 20)
+        Me.cmbErrorGrpID.TabIndex = 8
+        '
+        'LabelControl3
+        '
+        Me.LabelControl3.Location = New System.Drawing.Point(15, 82)
+        Me.LabelControl3.Name = "LabelControl3"
+        Me.LabelControl3.Size = New System.Drawing.Size(36, 14)
+        Me.LabelControl3.TabIndex = 7
+        Me.LabelControl3.Text = "Nhóm:"
+        Me.LabelControl3.Text1 = Nothing
+        Me.LabelControl3.Text2 = Nothing
+        '
+        'txtErrorGrpName
+        '
+        Me.txtErrorGrpName.EditValue = ""
+        Me.txtErrorGrpName.Enabled = False
+        Me.txtErrorGrpName.EnterMoveNextControl = True
+        Me.txtErrorGrpName.IsASCII = False
+        Me.txtErrorGrpName.IsCanEdit = False
+        Me.txtErrorGrpName.Location = New System.Drawing.Point(170, 79)
+        Me.txtErrorGrpName.Name = "txtErrorGrpName"
+        Me.txtErrorGrpName.Size = New System.Drawing.Size(294, 20)
+        Me.txtErrorGrpName.TabIndex = 9
+        '
+        'btnID
+        '
+        Me.btnID.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnID.Appearance.Options.UseFont = True
+        Me.btnID.DropDownArrowStyle = DevExpress.XtraEditors.DropDownArrowStyle.Show
+        Me.btnID.Image = CType(resources.GetObject("btnID.Image"), System.Drawing.Image)
+        Me.btnID.ImageLocation = DevExpress.XtraEditors.ImageLocation.MiddleCenter
+        Me.btnID.IsCanEdit = False
+        Me.btnID.Location = New System.Drawing.Point(170, 10)
+        Me.btnID.MenuStrip = Nothing
+        Me.btnID.Name = "btnID"
+        Me.btnID.Size = New System.Drawing.Size(20, 20)
+        Me.btnID.TabIndex = 2
+        Me.btnID.TabStop = False
+        Me.btnID.Text1 = Nothing
+        Me.btnID.Text2 = Nothing
+        '
+        'chkIsLocked
+        '
+        Me.chkIsLocked.EnterMoveNextControl = True
+        Me.chkIsLocked.IsCanEdit = True
+        Me.chkIsLocked.Location = New System.Drawing.Point(413, 10)
+        Me.chkIsLocked.Name = "chkIsLocked"
+        Me.chkIsLocked.Properties.AutoHeight = False
+        Me.chkIsLocked.Properties.AutoWidth = True
+        Me.chkIsLocked.Properties.Caption = "Khóa"
+        Me.chkIsLocked.Size = New System.Drawing.Size(49, 20)
+        Me.chkIsLocked.TabIndex = 3
+        Me.chkIsLocked.TabStop = False
+        Me.chkIsLocked.Text1 = Nothing
+        Me.chkIsLocked.Text2 = Nothing
+        Me.chkIsLocked.Value = 0
+        '
+        'txtErrorName2
+        '
+        Me.txtErrorName2.EditValue = ""
+        Me.txtErrorName2.EnterMoveNextControl = True
+        Me.txtErrorName2.IsASCII = False
+        Me.txtErrorName2.IsCanEdit = True
+        Me.txtErrorName2.Location = New System.Drawing.Point(64, 56)
+        Me.txtErrorName2.Name = "txtErrorName2"
+        Me.txtErrorName2.Properties.MaxLength = 100
+        Me.txtErrorName2.Size = New System.Drawing.Size(400, 20)
+        Me.txtErrorName2.TabIndex = 6
+        '
+        'txtErrorName1
+        '
+        Me.txtErrorName1.EditValue = ""
+        Me.txtErrorName1.EnterMoveNextControl = True
+        Me.txtErrorName1.IsASCII = False
+        Me.txtErrorName1.IsCanEdit = True
+        Me.txtErrorName1.Location = New System.Drawing.Point(64, 33)
+        Me.txtErrorName1.Name = "txtErrorName1"
+        Me.txtErrorName1.Properties.MaxLength = 100
+        Me.txtErrorName1.Size = New System.Drawing.Size(400, 20)
+        Me.txtErrorName1.TabIndex = 5
+        '
+        'lbBankName
+        '
+        Me.lbBankName.Location = New System.Drawing.Point(15, 36)
+        Me.lbBankName.Name = "lbBankName"
+        Me.lbBankName.Size = New System.Drawing.Size(41, 14)
+        Me.lbBankName.TabIndex = 4
+        Me.lbBankName.Text = "Tên lỗi:"
+        Me.lbBankName.Text1 = Nothing
+        Me.lbBankName.Text2 = Nothing
+        '
+        'txtErrorID
+        '
+        Me.txtErrorID.EditValue = ""
+        Me.txtErrorID.EnterMoveNextControl = True
+        Me.txtErrorID.IsASCII = True
+        Me.txtErrorID.IsCanEdit = True
+        Me.txtErrorID.Location = New System.Drawing.Point(64, 10)
+        Me.txtErrorID.Name = "txtErrorID"
+        Me.txtErrorID.Properties.CharacterCasing = CharacterCasing.Upper
+        Me.txtErrorID.Properties.MaxLength = 10
+        Me.txtErrorID.Size = New System.Drawing.Size(100, 20)
+        Me.txtErrorID.TabIndex = 1
+        '
+        'JS_Label66
+        '
+        Me.JS_Label66.Location = New System.Drawing.Point(15, 13)
+        Me.JS_Label66.Name = "JS_Label66"
+        Me.JS_Label66.Size = New System.Drawing.Size(34, 14)
+        Me.JS_Label66.TabIndex = 0
+        Me.JS_Label66.Text = "Mã lỗi:"
+        Me.JS_Label66.Text1 = Nothing
+        Me.JS_Label66.Text2 = Nothing
+        '
+        'JS_FindBar1
+        '
+        Me.JS_FindBar1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.JS_FindBar1.Excel = ""
+        Me.JS_FindBar1.Except = ""
+        Me.JS_FindBar1.FindID = ""
+        Me.JS_FindBar1.IsCustomImp = False
+        Me.JS_FindBar1.IsLockNoneFind = False
+        Me.JS_FindBar1.Location = New System.Drawing.Point(0, 0)
+        Me.JS_FindBar1.Name = "JS_FindBar1"
+        Me.JS_FindBar1.SelectedVisible = False
+        Me.JS_FindBar1.Size = New System.Drawing.Size(265, 523)
+        Me.JS_FindBar1.TabIndex = 0
+        Me.JS_FindBar1.Where = Nothing
+        '
+        'QC_frmErrorList
+        '
+        Me.Appearance.Options.UseFont = True
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(7.0!, 14.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(1084, 561)
+        Me.Controls.Add(Me.SplitContainerControl1)
+        Me.IsShowed = False
+        Me.Name = "QC_frmErrorList"
+        Me.Text = "Danh sách Mã lỗi"
+        CType(Me.SplitContainerControl1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.SplitContainerControl1.ResumeLayout(False)
+        CType(Me.dgvControl, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.dgvView, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.JS_PanelControl1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.JS_PanelControl1.ResumeLayout(False)
+        Me.JS_PanelControl1.PerformLayout()
+        CType(Me.cmbErrorLevelID.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.txtErrorLevelName.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.cmbErrorGrpID.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.txtErrorGrpName.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.chkIsLocked.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.txtErrorName2.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.txtErrorName1.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.txtErrorID.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents SplitContainerControl1 As Welvotro.Libs.JS_SplitContainerControl
+    Friend WithEvents dgvControl As Welvotro.Libs.JS_GridControl
+    Friend WithEvents dgvView As Welvotro.Libs.JS_GridView
+    Friend WithEvents JS_ActionBar1 As Welvotro.Libs.JS_ActionBar
+    Friend WithEvents JS_PanelControl1 As Welvotro.Libs.JS_PanelControl
+    Friend WithEvents chkIsLocked As Welvotro.Libs.JS_CheckBox
+    Friend WithEvents txtErrorName2 As Welvotro.Libs.JS_TextBox
+    Friend WithEvents txtErrorName1 As Welvotro.Libs.JS_TextBox
+    Friend WithEvents lbBankName As Welvotro.Libs.JS_Label
+    Friend WithEvents txtErrorID As Welvotro.Libs.JS_TextBox
+    Friend WithEvents JS_Label66 As Welvotro.Libs.JS_Label
+    Friend WithEvents JS_FindBar1 As Welvotro.Libs.JS_FindBar
+    Friend WithEvents btnID As Welvotro.Libs.JS_Button
+    Friend WithEvents cmbErrorLevelID As Welvotro.Libs.JS_Combo
+    Friend WithEvents txtErrorLevelName As Welvotro.Libs.JS_TextBox
+    Friend WithEvents JS_Label1 As Welvotro.Libs.JS_Label
+    Friend WithEvents cmbErrorGrpID As Welvotro.Libs.JS_Combo
+    Friend WithEvents LabelControl3 As Welvotro.Libs.JS_Label
+    Friend WithEvents txtErrorGrpName As Welvotro.Libs.JS_TextBox
+End Class

@@ -1,0 +1,235 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
+Partial Class YP_rpt73Packing
+    Inherits Libs.JS_Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()>
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()>
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(YP_rpt73Packing))
+        Dim GridLevelNode1 As DevExpress.XtraGrid.GridLevelNode = New DevExpress.XtraGrid.GridLevelNode()
+        Me.DockManager1 = New DevExpress.XtraBars.Docking.DockManager(Me.components)
+        Me.DockPanel1 = New DevExpress.XtraBars.Docking.DockPanel()
+        Me.DockPanel1_Container = New DevExpress.XtraBars.Docking.ControlContainer()
+        Me.XtraScrollableControl1 = New DevExpress.XtraEditors.XtraScrollableControl()
+        Me.JS_PrintBar1 = New Welvotro.Libs.JS_PrintBar()
+        Me.AP_ucCont1 = New Welvotro.AP.AP_ucPrintListed()
+        Me.JS_PanelControl1 = New Welvotro.Libs.JS_PanelControl()
+        Me.tabGrid = New DevExpress.XtraTab.XtraTabControl()
+        Me.pageLists = New DevExpress.XtraTab.XtraTabPage()
+        Me.dgcList = New Welvotro.Libs.JS_GridControl()
+        Me.dgbList = New Welvotro.Libs.JS_GridBand()
+        Me.AP_ucReportList1 = New Welvotro.AP.AP_ucReportList()
+        CType(Me.DockManager1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.DockPanel1.SuspendLayout()
+        Me.DockPanel1_Container.SuspendLayout()
+        Me.XtraScrollableControl1.SuspendLayout()
+        CType(Me.JS_PanelControl1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.JS_PanelControl1.SuspendLayout()
+        CType(Me.tabGrid, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.tabGrid.SuspendLayout()
+        Me.pageLists.SuspendLayout()
+        CType(Me.dgcList, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.dgbList, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'DockManager1
+        '
+        Me.DockManager1.DockingOptions.ShowCloseButton = False
+        Me.DockManager1.DockingOptions.ShowMaximizeButton = False
+        Me.DockManager1.Form = Me
+        Me.DockManager1.RootPanels.AddRange(New DevExpress.XtraBars.Docking.DockPanel() {Me.DockPanel1})
+        Me.DockManager1.TopZIndexControls.AddRange(New String() {"DevExpress.XtraBars.BarDockControl", "DevExpress.XtraBars.StandaloneBarDockControl", "System.Windows.Forms.StatusBar", "System.Windows.Forms.MenuStrip", "System.Windows.Forms.StatusStrip", "DevExpress.XtraBars.Ribbon.RibbonStatusBar", "DevExpress.XtraBars.Ribbon.RibbonControl", "DevExpress.XtraBars.Navigation.OfficeNavigationBar", "DevExpress.XtraBars.Navigation.TileNavPane", "DevExpress.XtraBars.TabFormControl"})
+        '
+        'DockPanel1
+        '
+        Me.DockPanel1.Controls.Add(Me.DockPanel1_Container)
+        Me.DockPanel1.Dock = DevExpress.XtraBars.Docking.DockingStyle.Left
+        Me.DockPanel1.ID = New System.Guid("0d30177e-116c-40f5-88ce-65f6e64017c0")
+        Me.DockPanel1.Location = New System.Drawing.Point(3, 3)
+        Me.DockPanel1.Name = "DockPanel1"
+        Me.DockPanel1.Options.AllowDockAsTabbedDocument = False
+        Me.DockPanel1.Options.AllowDockFill = False
+        Me.DockPanel1.Options.ShowCloseButton = False
+        Me.DockPanel1.OriginalSize = New System.Drawing.Size(330, 200)
+        Me.DockPanel1.Size = New System.Drawing.Size(330, 743)
+        Me.DockPanel1.Text = "Tùy chọn in"
+        '
+        'DockPanel1_Container
+        '
+        Me.DockPanel1_Container.AutoScroll = True
+        Me.DockPanel1_Container.Controls.Add(Me.XtraScrollableControl1)
+        Me.DockPanel1_Container.Location = New System.Drawing.Point(3, 26)
+        Me.DockPanel1_Container.Name = "DockPanel1_Container"
+        Me.DockPanel1_Container.Size = New System.Drawing.Size(323, 714)
+        Me.DockPanel1_Container.TabIndex = 0
+        '
+        'XtraScrollableControl1
+        '
+        Me.XtraScrollableControl1.Controls.Add(Me.JS_PrintBar1)
+        Me.XtraScrollableControl1.Controls.Add(Me.AP_ucReportList1)
+        Me.XtraScrollableControl1.Controls.Add(Me.AP_ucCont1)
+        Me.XtraScrollableControl1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.XtraScrollableControl1.Location = New System.Drawing.Point(0, 0)
+        Me.XtraScrollableControl1.Name = "XtraScrollableControl1"
+        Me.XtraScrollableControl1.Size = New System.Drawing.Size(323, 714)
+        Me.XtraScrollableControl1.TabIndex = 0
+        '
+        'JS_PrintBar1
+        '
+        Me.JS_PrintBar1.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.JS_PrintBar1.Appearance.Options.UseFont = True
+        Me.JS_PrintBar1.CloseEnable = True
+        Me.JS_PrintBar1.CloseImage = CType(resources.GetObject("JS_PrintBar1.CloseImage"), System.Drawing.Image)
+        Me.JS_PrintBar1.CloseText1 = "Đóng"
+        Me.JS_PrintBar1.CloseVisible = True
+        Me.JS_PrintBar1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.JS_PrintBar1.GridEnable = True
+        Me.JS_PrintBar1.GridHint = "Xem dữ liệu trên lưới (Ctrl+G)"
+        Me.JS_PrintBar1.GridImage = CType(resources.GetObject("JS_PrintBar1.GridImage"), System.Drawing.Image)
+        Me.JS_PrintBar1.GridText1 = "Xem lưới"
+        Me.JS_PrintBar1.GridVisible = True
+        Me.JS_PrintBar1.Location = New System.Drawing.Point(0, 80)
+        Me.JS_PrintBar1.Msg = ""
+        Me.JS_PrintBar1.Name = "JS_PrintBar1"
+        Me.JS_PrintBar1.Padding = New System.Windows.Forms.Padding(2)
+        Me.JS_PrintBar1.PivotEnable = True
+        Me.JS_PrintBar1.PivotHint = "Xem dữ liệu trên lưới (Ctrl+G)"
+        Me.JS_PrintBar1.PivotImage = CType(resources.GetObject("JS_PrintBar1.PivotImage"), System.Drawing.Image)
+        Me.JS_PrintBar1.PivotText1 = "Pivot"
+        Me.JS_PrintBar1.PivotVisible = True
+        Me.JS_PrintBar1.PrintEnable = True
+        Me.JS_PrintBar1.PrintHint = "Xem trước khi in (Ctrl+I)"
+        Me.JS_PrintBar1.PrintImage = CType(resources.GetObject("JS_PrintBar1.PrintImage"), System.Drawing.Image)
+        Me.JS_PrintBar1.PrintText1 = "Xem In"
+        Me.JS_PrintBar1.PrintVisible = True
+        Me.JS_PrintBar1.Size = New System.Drawing.Size(323, 40)
+        Me.JS_PrintBar1.TabIndex = 2
+        '
+        'AP_ucCont1
+        '
+        Me.AP_ucCont1.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.AP_ucCont1.Appearance.Options.UseFont = True
+        Me.AP_ucCont1.ButtonChecked = False
+        Me.AP_ucCont1.ButtonVisible = False
+        Me.AP_ucCont1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.AP_ucCont1.IsAllowEdit = DevExpress.XtraEditors.Controls.TextEditStyles.Standard
+        Me.AP_ucCont1.IsAllowListed = True
+        Me.AP_ucCont1.Location = New System.Drawing.Point(0, 0)
+        Me.AP_ucCont1.Name = "AP_ucCont1"
+        Me.AP_ucCont1.Padding = New System.Windows.Forms.Padding(2)
+        Me.AP_ucCont1.Size = New System.Drawing.Size(323, 40)
+        Me.AP_ucCont1.TabIndex = 0
+        Me.AP_ucCont1.TextTitle = "Số Cont:"
+        '
+        'JS_PanelControl1
+        '
+        Me.JS_PanelControl1.Controls.Add(Me.tabGrid)
+        Me.JS_PanelControl1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.JS_PanelControl1.IsCanEdit = False
+        Me.JS_PanelControl1.Location = New System.Drawing.Point(333, 3)
+        Me.JS_PanelControl1.Name = "JS_PanelControl1"
+        Me.JS_PanelControl1.Size = New System.Drawing.Size(748, 743)
+        Me.JS_PanelControl1.TabIndex = 0
+        Me.JS_PanelControl1.Value = CType(0, Byte)
+        '
+        'tabGrid
+        '
+        Me.tabGrid.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.tabGrid.Location = New System.Drawing.Point(2, 2)
+        Me.tabGrid.Name = "tabGrid"
+        Me.tabGrid.SelectedTabPage = Me.pageLists
+        Me.tabGrid.Size = New System.Drawing.Size(744, 739)
+        Me.tabGrid.TabIndex = 0
+        Me.tabGrid.TabPages.AddRange(New DevExpress.XtraTab.XtraTabPage() {Me.pageLists})
+        '
+        'pageLists
+        '
+        Me.pageLists.Controls.Add(Me.dgcList)
+        Me.pageLists.Name = "pageLists"
+        Me.pageLists.Size = New System.Drawing.Size(742, 713)
+        Me.pageLists.Text = "Data"
+        '
+        'dgcList
+        '
+        GridLevelNode1.RelationName = "Level1"
+        Me.dgcList.LevelTree.Nodes.AddRange(New DevExpress.XtraGrid.GridLevelNode() {GridLevelNode1})
+        Me.dgcList.Location = New System.Drawing.Point(54, 55)
+        Me.dgcList.MainView = Me.dgbList
+        Me.dgcList.Name = "dgcList"
+        Me.dgcList.Size = New System.Drawing.Size(489, 226)
+        Me.dgcList.TabIndex = 0
+        Me.dgcList.ViewCollection.AddRange(New DevExpress.XtraGrid.Views.Base.BaseView() {Me.dgbList})
+        '
+        'dgbList
+        '
+        Me.dgbList.GridControl = Me.dgcList
+        Me.dgbList.IsCustomSelection = False
+        Me.dgbList.Name = "dgbList"
+        '
+        'AP_ucReportList1
+        '
+        Me.AP_ucReportList1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.AP_ucReportList1.IsVisibleUM = False
+        Me.AP_ucReportList1.Location = New System.Drawing.Point(0, 40)
+        Me.AP_ucReportList1.Name = "AP_ucReportList1"
+        Me.AP_ucReportList1.Padding = New System.Windows.Forms.Padding(2)
+        Me.AP_ucReportList1.ReportID = Nothing
+        Me.AP_ucReportList1.Size = New System.Drawing.Size(323, 40)
+        Me.AP_ucReportList1.TabIndex = 1
+        '
+        'YP_rpt73Packing
+        '
+        Me.Appearance.Options.UseFont = True
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(7.0!, 14.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(1084, 749)
+        Me.Controls.Add(Me.JS_PanelControl1)
+        Me.Controls.Add(Me.DockPanel1)
+        Me.Name = "YP_rpt73Packing"
+        Me.Text = "Bảng tổng hợp đóng Cont"
+        CType(Me.DockManager1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.DockPanel1.ResumeLayout(False)
+        Me.DockPanel1_Container.ResumeLayout(False)
+        Me.XtraScrollableControl1.ResumeLayout(False)
+        CType(Me.JS_PanelControl1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.JS_PanelControl1.ResumeLayout(False)
+        CType(Me.tabGrid, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.tabGrid.ResumeLayout(False)
+        Me.pageLists.ResumeLayout(False)
+        CType(Me.dgcList, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.dgbList, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+
+    End Sub
+
+    Friend WithEvents DockManager1 As DevExpress.XtraBars.Docking.DockManager
+    Friend WithEvents DockPanel1 As DevExpress.XtraBars.Docking.DockPanel
+    Friend WithEvents DockPanel1_Container As DevExpress.XtraBars.Docking.ControlContainer
+    Friend WithEvents JS_PanelControl1 As Libs.JS_PanelControl
+    Friend WithEvents dgcList As Libs.JS_GridControl
+    Friend WithEvents dgbList As Libs.JS_GridBand
+    Friend WithEvents tabGrid As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents pageLists As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents JS_PrintBar1 As Libs.JS_PrintBar
+    Friend WithEvents XtraScrollableControl1 As DevExpress.XtraEditors.XtraScrollableControl
+    Friend WithEvents AP_ucCont1 As AP.AP_ucPrintListed
+    Friend WithEvents AP_ucReportList1 As AP.AP_ucReportList
+End Class

@@ -1,0 +1,238 @@
+Imports System.Data.SqlClient
+Imports Welvotro.Libs
+Imports Welvotro.FR
+
+''' <summary>
+''' Keeps the colour list in a DataTable shown through a BindingSource. Grid edits stay local until
+''' ListSave, ListDel or ListChange call the server procedures.
+''' </summary>
+Public Class YS_clsColor
+
+#Region " Property "
+    Public Property iSave As Byte
+    Public Property MenuID() As String
+    Public Property ListData As New DataTable
+    Public Property ListBind() As New BindingSource
+#End Region
+
+#Region " Query "
+    '@ListQuery
+    Private Sub ListQuery(where As String, IsTemp As Boolean)
+        With JS_Common.JS_SVR
+            .SqlCmdType = CommandType.StoredProcedure
+            .SqlText = "YS_spColor_Find"
+            .SqlParaClear()
+            .SqlParaAdd("@Where", where)
+            ' IsTemp refreshes only the current row in place, keeping binding and position.
+            ' Otherwise the whole table is replaced and rebound.
+            If IsTemp Then
+                Dim dt As DataTable = .ReturnDataTable
+                If Not dt Is Nothing AndAlso dt.Rows.Count > 0 Then
+                    ' The server row is matched to the local row on the ColorID column.
+                    JS_Data.JS_UpdateRow(dt.Rows(0), ListPosition(), "ColorID")
+                End If
+            Else
+                ' A new table object is assigned, so references kept to the old ListData go stale.
+                ListData = .ReturnDataTable
+                ListBind.DataSource = ListData
+            End If
+        End With
+    End Sub
+
+    '@ListLoad
+    Public Sub ListLoad(where As String)
+        'Gọi Proc
+        ListQuery(where, False)
+    End Sub
+
+    '@ListEdit : Ghi nhận dòng hiện tại
+    Public Sub ListEdit()
+        Dim dr As DataRow = ListPosition()
+        ' Quotes are doubled so the ID stays one SQL literal, e.g. AB'C becomes 'AB''C'.
+        Dim where As String = " WHERE (ColorID='" & Replace(dr.Item("ColorID").ToString(), "'", "''") & "')"
+
+        'Gọi Proc
+        ListQuery(where, True)
+    End Sub
+
+#End Region
+
+#Region " Edit In Grid "
+    '@ListAdd : Thêm mới 1 record vào DataTable, không ghi xuống Server
+    Public Function ListAdd() As DataRow
+        Dim dr As DataRow = ListData.NewRow()
+        JS_Data.JS_FixNull(dr)
+
+        ListData.Rows.Add(dr)
+        ' ListRead follows the move so bound controls show the new row's values.
+        ListBind.MoveLast()
+        ListRead()
+        Return dr
+    End Function
+
+    '@ListCopy : Copy 1 record vào DataTable, không ghi xuống Server
+    Public Function ListCopy() As DataRow
+        Dim dr As DataRow = JS_Data.JS_CopyRow(ListData, ListBind.Position)
+        With dr
+            ' A copy always starts unlocked, whatever the source row had.
+            .Item("IsLocked") = 0
+        End With
+
+        ListBind.MoveLast()
+        ListRead()
+        Return dr
+    End Function
+
+    '@ListDel : Ghi nhận xóa
+    Public Function ListDel() As Boolean
+        Dim dr As DataRow = ListPosition()
+        With JS_Common.JS_SVR
+            .SqlCmdType = CommandType.StoredProcedure
+            .SqlText = "YS_spColor_Del"
+            .SqlParaClear()
+            .SqlParaAdd("@ColorID", dr.Item("ColorID"))
+            .SqlParaAdd("@UserID", JS_Common.JS_LoginID)
+            .SqlParaAdd("@MenuID", MenuID)
+            ' The local row is not removed here; the caller handles that or reloads.
+            Return .ExecNonTrans
+        End With
+    End Function
+
+    '@ListSave : Cập nhật dòng hiện tại
+    Public Function ListSave() As Boolean
+        Dim dr As DataRow = ListPosition()
+        With JS_Common.JS_SVR
+            .SqlCmdType = CommandType.StoredProcedure
+            .SqlText = "YS_spColor_Save"
+            .SqlParaClear()
+            .SqlParaAdd("@ColorID", dr.Item("ColorID"))
+            .SqlParaAdd("@ColorName1", dr.Item("ColorName1"))
+            .SqlParaAdd("@ColorName2", dr.Item("ColorName2"))
+            .SqlParaAdd("@Barcode", dr.Item("Barcode"))
+            .SqlParaAdd("@IsLocked", dr.Item("IsLocked"))
+            ' CreatorID is the current login, not the row's stored creator.
+            .SqlParaAdd("@CreatorID", JS_Common.JS_LoginID)
+            .SqlParaAdd("@MenuID", MenuID)
+            ' iSave is passed through unchanged, so the caller must set it before saving.
+            .SqlParaAdd("@iSave", iSave)
+            Return .ExecNonTrans
+        End With
+    End Function
+
+    '@ListChange :Đổi ID dòng hiện tại
+    Public Function ListChange(colorID2 As String) As Boolean
+        Dim dr As DataRow = ListPosition()
+        With JS_Common.JS_SVR
+            .SqlCmdType = CommandType.StoredProcedure
+            .SqlText = "YS_spColor_Move"
+            .SqlParaClear()
+            .SqlParaAdd("@ColorID1", dr.Item("ColorID"))
+            .SqlParaAdd("@ColorID2", colorID2)
+            .SqlParaAdd("@UserID", JS_Common.JS_LoginID)
+            .SqlParaAdd("@MenuID", MenuID)
+            ' The local row keeps the old ColorID until it is refreshed or reloaded.
+            Return .ExecNonTrans
+        End With
+    End Function
+
+    '@ListExists : kiểm tra cái mới sửa có trên Server hay chưa
+    Public Function ListExists(colorID As String) As Boolean
+        ' An empty ID means check the current row, but only when iSave is 2; otherwise the result
+        ' is False without a query.
+        If colorID.Equals("") Then
+            If iSave <> 2 Then Return False
+            Dim dr As DataRow = ListPosition()
+            colorID = dr.Item("ColorID")
+        End If
+
+        With JS_Common.JS_SVR
+            .SqlCmdType = CommandType.Text
+            .SqlText = "SELECT ColorID FROM YS_tblColor WHERE (ColorID=@ColorID)"
+            .SqlParaClear()
+            .SqlParaAdd("@ColorID", colorID)
+            Dim dt As DataTable = .ReturnDataTable
+            ' True when at least one row matches; a null result counts as not found.
+            If Not dt Is Nothing AndAlso dt.Rows.Count > 0 Then Return True
+            Return False
+        End With
+    End Function
+
+    '@ListImp: Import from excel
+    Public Sub ListImp()
+        With JS_Common.JS_SVR
+            .SqlCmdType = CommandType.StoredProcedure
+            .SqlText = "YS_spColor_Imp"
+            .SqlParaClear()
+            .SqlParaAdd("@CreatorID", JS_Common.JS_LoginID)
+            .SqlParaAdd("@OutputName", JS_Common.JS_OutputName)
+
+            Dim dt As DataTable = .ReturnDataTable
+            ' A null result leaves the current list untouched.
+            If Not dt Is Nothing Then
+                ' Rows.Clear does not mark rows Deleted, so nothing is queued for deletion before
+                ' the merge.
+                ListData.Rows.Clear()
+                ListData.Merge(dt, True)
+            End If
+        End With
+    End Sub
+
+    '@ListRead
+    Public Sub ListRead()
+        ' EndEdit commits the pending edit first so ReadValue does not overwrite it.
+        ListBind.EndEdit()
+        For Each bd As Binding In ListBind.CurrencyManager.Bindings
+            bd.ReadValue()
+        Next
+    End Sub
+
+    '@ListWrite
+    Public Sub ListWrite()
+        ' Control values are pushed into the data source, the reverse of ListRead.
+        ListBind.EndEdit()
+        For Each bd As Binding In ListBind.CurrencyManager.Bindings
+            bd.WriteValue()
+        Next
+    End Sub
+
+    '@ListPosition
+    Public Function ListPosition() As DataRow
+        Dim dr As DataRow
+        ' With no current row, a blank detached row is returned, and edits to it are not kept.
+        If ListBind.Position < 0 Then
+            dr = ListData.NewRow()
+            JS_Data.JS_FixNull(dr)
+        Else
+            ' The binding position indexes ListData.Rows directly. This holds only while the view
+            ' keeps table order.
+            dr = ListData.Rows(ListBind.Position)
+            If dr.RowState = DataRowState.Deleted OrElse dr.RowState = DataRowState.Detached Then
+                ' Deleted rows are dropped so the index points at a live row. The recursion
+                ' repeats until it does.
+                ListData.AcceptChanges()
+                dr = ListPosition()
+            End If
+        End If
+        Return dr
+    End Function
+
+    '@ListCount
+    Public Function ListCount() As Integer
+        If ListData Is Nothing Then Return 0
+        ' This counts the bound view, not ListData.Rows, so a filter changes the result.
+        Return ListBind.Count
+    End Function
+
+    '@ListPrint
+    Public Sub ListPrint()
+        Dim para As New JS_ParaFR
+        With para
+            .ReportID = MenuID
+        End With
+
+        'Report
+        FR_MenuFR.ReportShow(para)
+    End Sub
+#End Region
+
+End Class
