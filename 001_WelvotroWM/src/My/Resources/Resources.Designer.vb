@@ -1,0 +1,30 @@
+Option Strict On
+Option Explicit On
+
+Namespace My.Resources
+
+    ' The part's images, each a blank placeholder in Resources.resx.
+    <Global.Microsoft.VisualBasic.HideModuleNameAttribute()>
+    Friend Module Resources
+
+        Private resourceMan As Global.System.Resources.ResourceManager
+
+        Private resourceCulture As Global.System.Globalization.CultureInfo
+
+        Friend ReadOnly Property ResourceManager() As Global.System.Resources.ResourceManager
+            Get
+                If Object.ReferenceEquals(resourceMan, Nothing) Then
+                    resourceMan = New Global.System.Resources.ResourceManager("Welvotro.WM.Resources", GetType(Resources).Assembly)
+                End If
+                Return resourceMan
+            End Get
+        End Property
+
+        Friend ReadOnly Property Task() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("Task", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+    End Module
+End Namespace

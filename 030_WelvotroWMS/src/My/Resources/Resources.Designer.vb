@@ -1,0 +1,66 @@
+Option Strict On
+Option Explicit On
+
+Namespace My.Resources
+
+    ' The part's images, each a blank placeholder in Resources.resx.
+    <Global.Microsoft.VisualBasic.HideModuleNameAttribute()>
+    Friend Module Resources
+
+        Private resourceMan As Global.System.Resources.ResourceManager
+
+        Private resourceCulture As Global.System.Globalization.CultureInfo
+
+        Friend ReadOnly Property ResourceManager() As Global.System.Resources.ResourceManager
+            Get
+                If Object.ReferenceEquals(resourceMan, Nothing) Then
+                    resourceMan = New Global.System.Resources.ResourceManager("Welvotro.WMS.Resources", GetType(Resources).Assembly)
+                End If
+                Return resourceMan
+            End Get
+        End Property
+
+        Friend ReadOnly Property Add() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("Add", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property Back() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("Back", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property Excel() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("Excel", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property Home() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("Home", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property Ok() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("Ok", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property Print2() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("Print2", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property Save() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("Save", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+    End Module
+End Namespace

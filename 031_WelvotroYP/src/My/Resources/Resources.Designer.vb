@@ -1,0 +1,120 @@
+Option Strict On
+Option Explicit On
+
+Namespace My.Resources
+
+    ' The part's images, each a blank placeholder in Resources.resx.
+    <Global.Microsoft.VisualBasic.HideModuleNameAttribute()>
+    Friend Module Resources
+
+        Private resourceMan As Global.System.Resources.ResourceManager
+
+        Private resourceCulture As Global.System.Globalization.CultureInfo
+
+        Friend ReadOnly Property ResourceManager() As Global.System.Resources.ResourceManager
+            Get
+                If Object.ReferenceEquals(resourceMan, Nothing) Then
+                    resourceMan = New Global.System.Resources.ResourceManager("Welvotro.YP.Resources", GetType(Resources).Assembly)
+                End If
+                Return resourceMan
+            End Get
+        End Property
+
+        Friend ReadOnly Property addcalculatedfield_16x16() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("addcalculatedfield_16x16", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property apply_16x16() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("apply_16x16", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property boemployee_16x16() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("boemployee_16x16", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property copy_16x16() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("copy_16x16", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property deletelist2_16x16() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("deletelist2_16x16", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property Down1() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("Down1", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property Excel() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("Excel", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property insert_16x16() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("insert_16x16", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property Left_16x16() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("Left_16x16", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property Notes2() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("Notes2", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property Print2() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("Print2", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property right_16x16() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("right_16x16", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property showdetail_16x16() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("showdetail_16x16", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property Up() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("Up", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property up2_16x16() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("up2_16x16", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property weightedpies_16x16() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("weightedpies_16x16", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+    End Module
+End Namespace
