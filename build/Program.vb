@@ -66,6 +66,7 @@ Module Program
                 Next
                 Return Report(parts, errors, False, only, outDir, frameworkRefs)
             End If
+            Dim before = failing.Sum(Function(e) e.Key.Removed.Count)
             For Each e In failing
                 For Each file In e.Value.Select(Function(d) d.Location.SourceTree?.FilePath).Where(Function(f) f IsNot Nothing).Distinct()
                     e.Key.Removed.Add(Rel(e.Key, file))
@@ -73,6 +74,7 @@ Module Program
                 Next
                 Console.WriteLine($"{e.Key.Name}: {e.Key.Removed.Count} files out")
             Next
+            If failing.Sum(Function(e) e.Key.Removed.Count) = before Then Return Report(parts, errors, False, only, outDir, frameworkRefs)
         Loop
     End Function
 

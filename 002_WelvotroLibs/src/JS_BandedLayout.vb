@@ -20,8 +20,8 @@ Public Class JS_BandedLayout
     Private Property IsMerge As Boolean = False
 
     Public Sub Layout()
-        Dim dr = From row In JS_cbGridList Where row.Field(Of String)("GridID").Equals(GridID, StringComparison.CurrentCultureIgnoreCase) Select row
-        Dim dt = From row In JS_cbGridColu Where row.Field(Of String)("GridID").Equals(GridID, StringComparison.CurrentCultureIgnoreCase) Select row
+        Dim dr = From row In JS_dtGridList Where row.Field(Of String)("GridID").Equals(GridID, StringComparison.CurrentCultureIgnoreCase) Select row
+        Dim dt = From row In JS_dtGridColu Where row.Field(Of String)("GridID").Equals(GridID, StringComparison.CurrentCultureIgnoreCase) Select row
 
         Dim rowList As New DataTable
         Dim rowCol As New DataTable

@@ -18,12 +18,12 @@ Public Class JS_Combo
 
 #Region "Design Property"
 
-    <ComponentModel.ToolboxItem(False), Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)> Public Property ComboID As String = ""
-    <ComponentModel.ToolboxItem(False), Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)> Public Property MenuID As String = ""
-    <ComponentModel.ToolboxItem(False), Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)> Public Property IsRefresh As Boolean = False
+    <ToolboxItem(False), Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)> Public Property ComboID As String = ""
+    <ToolboxItem(False), Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)> Public Property MenuID As String = ""
+    <ToolboxItem(False), Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)> Public Property IsRefresh As Boolean = False
 
 
-    <ComponentModel.ToolboxItem(False), Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)> Public ReadOnly Property ItemCount As Integer
+    <ToolboxItem(False), Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)> Public ReadOnly Property ItemCount As Integer
         Get
             ' Only a DataTable source is counted. A DataView or any other source reports 0.
             If GetType(Data.DataTable).IsInstanceOfType(Properties.DataSource) Then
@@ -38,7 +38,7 @@ Public Class JS_Combo
             End If
         End Get
     End Property
-    <ComponentModel.ToolboxItem(False), Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)> Default Public ReadOnly Property GetRowByKeyValue(ByVal KeyID As String) As DataRow
+    <ToolboxItem(False), Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)> Default Public ReadOnly Property GetRowByKeyValue(ByVal KeyID As String) As DataRow
         Get
             If GetType(Data.DataTable).IsInstanceOfType(Properties.DataSource) Then
                 Dim dt As DataTable = TryCast(Properties.DataSource, DataTable)
@@ -65,7 +65,13 @@ Public Class JS_Combo
             End If
         End Get
     End Property
-    <ComponentModel.ToolboxItem(False), Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)> Public Function GetColumnValue(ByVal fieldName As String, ByVal noValue As Object) As Object
+    ''' <summary>The name other screens read GetRowByKeyValue by.</summary>
+    <ToolboxItem(False), Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)> Public ReadOnly Property ItemRow(ByVal KeyID As String) As DataRow
+        Get
+            Return GetRowByKeyValue(KeyID)
+        End Get
+    End Property
+    <ToolboxItem(False), Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)> Public Function GetColumnValue(ByVal fieldName As String, Optional ByVal noValue As Object = Nothing) As Object
         ' An empty text means nothing is selected, so noValue is returned instead of any column
         ' value.
         If Me.Text.Equals("") Then
@@ -79,7 +85,7 @@ Public Class JS_Combo
             End If
         End If
     End Function
-    <ComponentModel.ToolboxItem(False), Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)> Public Overloads Property DataSource As Object
+    <ToolboxItem(False), Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)> Public Overloads Property DataSource As Object
         Get
             Return Me.Properties.DataSource
         End Get
@@ -218,6 +224,8 @@ Public Class JS_Combo
                 ' EditValue and the binding are cleared too.
                 Text = ""
                 DoClosePopup(DevExpress.XtraEditors.PopupCloseMode.Immediate)
+            ElseIf e.KeyCode = Keys.F2 Then
+                RaiseEvent DataAdd()
             ElseIf e.KeyCode = Keys.F3 Then
                 RaiseEvent DataFind()
             ElseIf e.KeyCode = Keys.F5 Then
@@ -263,9 +271,11 @@ Public Class JS_Combo
         End Set
     End Property
     Public Delegate Sub OnAftRefresh()
+    Public Delegate Sub OnDataAdd()
     Public Delegate Sub OnDataFind()
     Public Delegate Sub OnDataRefresh()
     Public Delegate Sub OnMenuItemClick(ByVal Sender As Object, ByVal e As EventArgs)
+    Public Event DataAdd As OnDataAdd
     Public Event DataFind As OnDataFind
     Public Event DataRefresh As OnDataRefresh
     Public Event AftRefresh As OnAftRefresh

@@ -12,9 +12,11 @@ Imports DevExpress.XtraEditors.Repository
 Public Class JS_ComboX
     Inherits RepositoryItemLookUpEdit
 
+    Public Delegate Sub OnDataAdd()
     Public Delegate Sub OnDataFind()
     Public Delegate Sub OnDataRefresh()
     Public Delegate Sub OnMenuItemClick(Sender As Object, e As EventArgs)
+    Public Event DataAdd As OnDataAdd
 
     ''' <summary>
     ''' có sử menu chung hay ko
@@ -274,6 +276,9 @@ Public Class JS_ComboX
 
         If e.KeyCode = System.Windows.Forms.Keys.Delete Then
             EditValue = ""
+
+        ElseIf e.KeyCode = System.Windows.Forms.Keys.F2 Then
+            RaiseEvent DataAdd()
 
         ElseIf e.KeyCode = System.Windows.Forms.Keys.F3 Then
             RaiseEvent DataFind()

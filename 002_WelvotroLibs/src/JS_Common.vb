@@ -59,5 +59,5 @@ Public Module JS_Common
     ''' One shared command object: each caller sets type, text and parameters right before running
     ''' it.
     ''' </summary>
-    Public JS_SVR As New JS_SqlSvr
+    Public Property JS_SVR As New JS_SqlSvr
 End Module

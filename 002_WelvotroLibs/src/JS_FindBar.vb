@@ -578,7 +578,7 @@ NoValue:
         End Select
     End Sub
 
-    Public Sub MenuItemAdd(_Name As String, _Text As String, _Tag As String, Optional _Image As Drawing.Image = Nothing)
+    Public Sub MenuItemAdd(_Name As String, _Text As String, _Tag As String, Optional _Image As System.Drawing.Image = Nothing)
         btnTool.MenuItemAdd(_Name, _Text, _Tag, _Image, False)
         ' The arrow is hidden again after each added item, matching IniMenu.
         btnTool.ShowArrowButton = False

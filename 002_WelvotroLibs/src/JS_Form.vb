@@ -15,6 +15,9 @@ Public Class JS_Form
     <ToolboxItemAttribute(False)> Public Property IsLoading As Boolean
     <ToolboxItemAttribute(False)> Public Property IsCenter As Boolean
     <ToolboxItemAttribute(False)> Public Property Lang As New JS_clsLangForm
+    ''' <summary>The Vietnamese and English captions of the form, which JS_clsLangForm reads and writes as it does the controls'.</summary>
+    <ToolboxItemAttribute(False)> Public Property Text1 As String
+    <ToolboxItemAttribute(False)> Public Property Text2 As String
 
     Public Event StatusChanged As OnStatusChanged
     Public Delegate Sub OnStatusChanged(ByVal Sender As Object, ByVal e As EventArgs)

@@ -192,7 +192,7 @@ Public Module JS_Funs
         Next
         Return False
     End Function
-    Public Function JS_GetOpenedForm(ByVal _Name As String) As JS_Form
+    Public Function JS_GetOpenedForm(ByVal _Name As String) As Object
         For Each _Form As Object In Application.OpenForms
             If _Form.Name.Equals(_Name) Then
                 If TypeOf (_Form) Is JS_Form Then Return _Form
@@ -259,8 +259,8 @@ Public Module JS_Funs
         Loop
         Return nDay
     End Function
-    Public Function JS_MsgBox(ByVal _Msg As String, ByVal _DialogResult As MsgBoxStyle, _
-                                ByVal _Image As JS_MsgImage, ByVal _Button As JS_MsgButton) As DialogResult
+    Public Function JS_MsgBox(ByVal _Msg As String, Optional ByVal _DialogResult As MsgBoxStyle = MsgBoxStyle.OkOnly, _
+                                Optional ByVal _Image As JS_MsgImage = JS_MsgImage.Warning, Optional ByVal _Button As JS_MsgButton = JS_MsgButton.OKOnly) As DialogResult
         Dim oMsg As New JS_MsgShow
         With oMsg
             .Msg = _Msg : .ButtonStyle = _DialogResult : .ImageShow = _Image : .Button = _Button : .TopMost = True

@@ -10,13 +10,25 @@ Public Module JS_Data
     ''' </summary>
     ''' <param name="qry">Một Linq lq. </param>
     ''' <param name="dt">Khi qry rỗng thì dt.Clone sẽ được trả về.</param>
-    Public Function JS_Linq2Table(ByVal qry As EnumerableRowCollection(Of DataRow), ByVal dt As DataTable) As DataTable
+    <System.Runtime.CompilerServices.Extension> Public Function JS_Linq2Table(ByVal qry As EnumerableRowCollection(Of DataRow), ByVal dt As DataTable) As DataTable
         ' CopyToDataTable throws on an empty source, so an empty query returns dt.Clone, which
         ' has the columns but no rows.
         If qry.Count > 0 Then
             Return (qry.CopyToDataTable())
         End If
         Return dt.Clone
+    End Function
+    ''' <summary>
+    ''' The same for a query written "Select row, dt" without brackets, which VB reads as one query
+    ''' that selects each row together with its table: the rows selected (an empty table when there are none).
+    ''' </summary>
+    Public Function JS_Linq2Table(Of T)(ByVal qry As EnumerableRowCollection(Of T)) As DataTable
+        Dim props = GetType(T).GetProperties()
+        Dim pRow = props.First(Function(p) p.PropertyType Is GetType(DataRow))
+        Dim items = qry.ToList()
+        If items.Count > 0 Then Return items.Select(Function(x) CType(pRow.GetValue(x), DataRow)).CopyToDataTable()
+        ' The selected table stands in each item only, so with no item there are no columns to copy.
+        Return New DataTable
     End Function
     ''' <summary>
     ''' Tìm vị trí bắt đầu của giá trị trong 1 bảng dữ liệu
@@ -177,7 +189,7 @@ Public Module JS_Data
     ''' <param name="data">Bảng chứa dòng sẽ bị xóa.</param>
     ''' <param name="colName">Là cột xác định row cần xóa.</param>
     ''' <param name="val">Giá trị của cột.</param>
-    Public Sub JS_DelRow(ByVal data As DataTable, ByVal colName As String, ByVal val As Object, ByVal iKindValue As Byte)
+    Public Sub JS_DelRow(ByVal data As DataTable, ByVal colName As String, ByVal val As Object, Optional ByVal iKindValue As Byte = 0)
         data.AcceptChanges()
         ' Deleting changes Rows, so the loop cannot continue; it stops and calls itself again
         ' until no row matches. Each match adds one level of recursion.

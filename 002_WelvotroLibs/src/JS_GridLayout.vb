@@ -56,6 +56,10 @@ Public Class JS_GridLayout
     End Sub
 #End Region
 #Region " Methods "
+    ''' <summary>The name other screens call Layout by.</summary>
+    Public Sub GridLayout()
+        Layout()
+    End Sub
     Public Sub Layout()
         ' Grid info is loaded only when the column table has not been filled yet.
         If JS_Common.JS_dtGridColu Is Nothing Then JS_Funs.JS_GridInfoLoad()

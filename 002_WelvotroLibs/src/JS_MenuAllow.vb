@@ -26,7 +26,7 @@ Public Class JS_MenuAllow
             Return _Clone
         End Get
     End Property
-    Private Sub AllowLoad()
+    Private Sub AllowTable()
         With JS_Common.JS_SVR
             .SqlCmdType = CommandType.StoredProcedure
             .SqlText = "AD_spMenuAllow_Get"
@@ -35,10 +35,14 @@ Public Class JS_MenuAllow
             JS_Common.JS_dtAllow = .ReturnDataTable
         End With
     End Sub
+    ''' <summary>The name other screens call AllowGet by: the rights on MenuID for BranchID.</summary>
+    Public Sub AllowLoad()
+        AllowGet()
+    End Sub
     Public Sub AllowGet()
         ' The table is cached in JS_dtAllow and loaded only while empty, so it holds the rows for
         ' the UserID of the first caller.
-        If JS_Common.JS_dtAllow Is Nothing Then AllowLoad()
+        If JS_Common.JS_dtAllow Is Nothing Then AllowTable()
         ' A blank, "%" or "*" branch falls back to the session branch.
         If {"", "%", "*"}.Contains(BranchID) Then BranchID = JS_Common.JS_BranchID
         Dim _Allow = From row In JS_Common.JS_dtAllow

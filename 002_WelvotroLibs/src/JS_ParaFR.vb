@@ -58,6 +58,15 @@ Public Class JS_ParaFR
     Public Property IsFooterPrt() As Boolean = True 'Y/N
     Public Property IsReturn() As Boolean = False 'Y/N
     Public Property IsSignature() As Boolean = False 'Y/N
+    ''' <summary>The name other screens set IsSignature by.</summary>
+    Public Property IsCustomSign As Boolean
+        Get
+            Return IsSignature
+        End Get
+        Set(value As Boolean)
+            IsSignature = value
+        End Set
+    End Property
     Public Property IsChecked() As Boolean = False 'Y/N
     Public Property IsThrilldown() As Boolean = False 'Y/N
 

@@ -17,15 +17,15 @@ Imports DevExpress.Data.Filtering
 Public Class JS_Search
     Inherits DevExpress.XtraEditors.SearchLookUpEdit
 
-    <ComponentModel.Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden), ToolboxItem(False)> Public Property MenuID As String = ""
-    <ComponentModel.Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden), ToolboxItem(False)> Public Property GridID As String = ""
-    <ComponentModel.Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden), ToolboxItem(False)> Public Property AddID As String = ""
-    <ComponentModel.Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden), ToolboxItem(False)> Public Property Filter As CriteriaOperator
-    <ComponentModel.Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden), ToolboxItem(False)> Public Property ShowFilterPanelMode As ShowFilterPanelMode
-    <ComponentModel.Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden), ToolboxItem(False)> Public Property ShowAutoFilterRow As Boolean = False
-    <ComponentModel.Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden), ToolboxItem(False)> Public Property IsRefresh As Boolean = False
-    <ComponentModel.Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden), ToolboxItem(False)> Private Property GridView As JS_GridView
-    <ComponentModel.Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden), ToolboxItem(False)> Public ReadOnly Property ItemCount As Integer
+    <Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden), ToolboxItem(False)> Public Property MenuID As String = ""
+    <Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden), ToolboxItem(False)> Public Property GridID As String = ""
+    <Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden), ToolboxItem(False)> Public Property AddID As String = ""
+    <Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden), ToolboxItem(False)> Public Property Filter As CriteriaOperator
+    <Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden), ToolboxItem(False)> Public Property ShowFilterPanelMode As ShowFilterPanelMode
+    <Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden), ToolboxItem(False)> Public Property ShowAutoFilterRow As Boolean = False
+    <Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden), ToolboxItem(False)> Public Property IsRefresh As Boolean = False
+    <Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden), ToolboxItem(False)> Private Property GridView As JS_GridView
+    <Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden), ToolboxItem(False)> Public ReadOnly Property ItemCount As Integer
         Get
             ' Only DataTable and DataView sources are counted. Any other source counts as 0, which
             ' also turns off popup sizing and the search-box prefill.
@@ -40,7 +40,7 @@ Public Class JS_Search
             End If
         End Get
     End Property
-    <ComponentModel.Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden), ToolboxItem(False)> Public ReadOnly Property ItemFisrt As String
+    <Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden), ToolboxItem(False)> Public ReadOnly Property ItemFisrt As String
         Get
             ' An empty source returns "". Otherwise the first row's key must convert with CStr.
             If ItemCount <= 0 Then Return ""
@@ -55,7 +55,7 @@ Public Class JS_Search
             End If
         End Get
     End Property
-    <ComponentModel.Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden), ToolboxItem(False)> Default Public ReadOnly Property GetColumnValue(ByVal colName As String, ByVal noValue As Object) As Object
+    <Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden), ToolboxItem(False)> Default Public ReadOnly Property GetColumnValue(ByVal colName As String, Optional ByVal noValue As Object = Nothing) As Object
         Get
             ' Returns noValue when no row is selected.
             Dim obj As Object = GetSelectedDataRow()
@@ -66,7 +66,7 @@ Public Class JS_Search
             End If
         End Get
     End Property
-    <ComponentModel.Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden), ToolboxItem(False)> Public ReadOnly Property GetRowByKeyValue(ByVal KeyID As String) As DataRow
+    <Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden), ToolboxItem(False)> Public ReadOnly Property GetRowByKeyValue(ByVal KeyID As String) As DataRow
         Get
             If TypeOf Me.Properties.DataSource Is DataTable Then
                 Dim tab As DataTable = TryCast(Me.Properties.DataSource, DataTable)
@@ -104,7 +104,7 @@ Public Class JS_Search
 
         End Get
     End Property
-    <ComponentModel.Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden), ToolboxItem(False)> Public Shadows Property DataSource As Object
+    <Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden), ToolboxItem(False)> Public Shadows Property DataSource As Object
         Get
             Return Me.Properties.DataSource
         End Get
@@ -124,9 +124,9 @@ Public Class JS_Search
             PopupSize()
         End Set
     End Property
-    <ComponentModel.Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden), ToolboxItem(False)>
+    <Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden), ToolboxItem(False)>
     Private Property PopupH As Integer = 0
-    <ComponentModel.Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden), ToolboxItem(False)>
+    <Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden), ToolboxItem(False)>
     Private Property PopupW As Integer = 0
     Public Shadows Property Text As String
         Get

@@ -107,7 +107,7 @@ Public Class AP_Branch
 
     Private Sub Me_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         If DesignMode Then Exit Sub
-        Me.Visible = SetupAD.IsBranch
+        Me.Visible = SetupAD.IsMultiBranch
         ' Grouping starts checked only when the control is shown and SetupAP.IsDepend is off.
         chkIsBranch.Checked() = (Not SetupAP.IsDepend) AndAlso Me.Visible
         Me.Height = 80

@@ -9,12 +9,55 @@ Public Class AP_EntryBar
     Public Event EntryStatusChanged As OnEntryStatusChanged
     Public Event ButtonBefClick As OnButtonBefClick
     Public Event ButtonAftClick As OnButtonAftClick
+    Public Event MultiCloseClick As OnButtonAftClick
 
     <System.ComponentModel.ToolboxItem(False), System.ComponentModel.Browsable(False), System.ComponentModel.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Hidden)>
     Public Property ParaFR As New JS_ParaFR
     <System.ComponentModel.ToolboxItem(False), System.ComponentModel.Browsable(False), System.ComponentModel.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Hidden)>
     Public Property Entry As New AP_clsEntryBar
     Private Property MenuAllow As New JS_MenuAllow
+    ''' <summary>The names other screens give ParaFR's MenuID, BranchID and MRowID.</summary>
+    <System.ComponentModel.Browsable(False), System.ComponentModel.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Hidden)>
+    Public Property MenuID As String
+        Get
+            Return ParaFR.MenuID
+        End Get
+        Set(value As String)
+            ParaFR.MenuID = value
+        End Set
+    End Property
+    <System.ComponentModel.Browsable(False), System.ComponentModel.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Hidden)>
+    Public Property BranchID As String
+        Get
+            Return ParaFR.BranchID
+        End Get
+        Set(value As String)
+            ParaFR.BranchID = value
+        End Set
+    End Property
+    <System.ComponentModel.Browsable(False), System.ComponentModel.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Hidden)>
+    Public Property MRowID As String
+        Get
+            Return ParaFR.MRowID
+        End Get
+        Set(value As String)
+            ParaFR.MRowID = value
+        End Set
+    End Property
+    ''' <summary>The document's closed and approval codes now shown.</summary>
+    Public ReadOnly Property iClosed As String
+        Get
+            Return cmbiClosed.Text
+        End Get
+    End Property
+    Public ReadOnly Property iApp As String
+        Get
+            Return cmbiApp.Text
+        End Get
+    End Property
+    ''' <summary>The host closes the checked rows of its own list: the multi-close button raises MultiCloseClick.</summary>
+    <System.ComponentModel.Browsable(False), System.ComponentModel.DesignerSerializationVisibility(System.ComponentModel.DesignerSerializationVisibility.Hidden)>
+    Public Property IsMultiClose As Boolean
     Private Property IsLoaded As Boolean = False
 
     Private Sub DataInit()
@@ -86,7 +129,7 @@ Public Class AP_EntryBar
             btnCL.Enabled = IIf(.Item("iClosed") = 0, MenuAllow.IsCL, False)
             btnOP.Enabled = IIf(.Item("iClosed") > 0, MenuAllow.IsOP, False)
             ' Batch close needs both rights and a non-empty SessionID.
-            btnMultiCL.Enabled = MenuAllow.IsCL AndAlso MenuAllow.IsOP AndAlso Not ParaFR.SessionID.Equals("")
+            btnMultiCL.Enabled = MenuAllow.IsCL AndAlso MenuAllow.IsOP AndAlso (IsMultiClose OrElse Not ParaFR.SessionID.Equals(""))
             btnApproval.Enabled = .Item("iClosed") = 0
         End With
     End Sub
@@ -167,11 +210,15 @@ Public Class AP_EntryBar
     Private Sub btnMultiCL_Click(sender As Object, e As EventArgs) Handles btnMultiCL.Click
         ' This button and btnApproval never read Tag, so the host cannot veto them.
         RaiseEvent ButtonBefClick(btnMultiCL, e)
-        With New AP_frmEntryClose
-            .MenuAllow = MenuAllow.Clone
-            .ParaFR = ParaFR
-            .ShowDialog()
-        End With
+        If IsMultiClose Then
+            RaiseEvent MultiCloseClick(btnMultiCL, e)
+        Else
+            With New AP_frmEntryClose
+                .MenuAllow = MenuAllow.Clone
+                .ParaFR = ParaFR
+                .ShowDialog()
+            End With
+        End If
 
         RaiseEvent ButtonAftClick(btnMultiCL, e)
     End Sub

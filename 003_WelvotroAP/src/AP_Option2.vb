@@ -54,6 +54,31 @@ Public Class AP_Option2
             opt.Properties.Items(1).Description = value
         End Set
     End Property
+    ''' <summary>The English texts (the item's Tag holds an option's).</summary>
+    Public Property Text2Title As String
+        Get
+            Return grb.Text2
+        End Get
+        Set(value As String)
+            grb.Text2 = value
+        End Set
+    End Property
+    Public Property Text2Opt1 As String
+        Get
+            Return Welvotro.Libs.JS_IsNull(opt.Properties.Items(0).Tag, "")
+        End Get
+        Set(value As String)
+            opt.Properties.Items(0).Tag = value
+        End Set
+    End Property
+    Public Property Text2Opt2 As String
+        Get
+            Return Welvotro.Libs.JS_IsNull(opt.Properties.Items(1).Tag, "")
+        End Get
+        Set(value As String)
+            opt.Properties.Items(1).Tag = value
+        End Set
+    End Property
 #End Region
 
 #Region "Property Value"

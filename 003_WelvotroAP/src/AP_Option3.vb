@@ -78,6 +78,39 @@ Public Class AP_Option3
             Me.opt.Properties.Items(2).Description = value
         End Set
     End Property
+    ''' <summary>The English texts (the item's Tag holds an option's).</summary>
+    Public Property Text2Title As String
+        Get
+            Return grb.Text2
+        End Get
+        Set(value As String)
+            grb.Text2 = value
+        End Set
+    End Property
+    Public Property Text2Opt1 As String
+        Get
+            Return Welvotro.Libs.JS_IsNull(opt.Properties.Items(0).Tag, "")
+        End Get
+        Set(value As String)
+            opt.Properties.Items(0).Tag = value
+        End Set
+    End Property
+    Public Property Text2Opt2 As String
+        Get
+            Return Welvotro.Libs.JS_IsNull(opt.Properties.Items(1).Tag, "")
+        End Get
+        Set(value As String)
+            opt.Properties.Items(1).Tag = value
+        End Set
+    End Property
+    Public Property Text2Opt3 As String
+        Get
+            Return Welvotro.Libs.JS_IsNull(opt.Properties.Items(2).Tag, "")
+        End Get
+        Set(value As String)
+            opt.Properties.Items(2).Tag = value
+        End Set
+    End Property
 
     ''' <summary>
     ''' Not range-checked, so a caller can store a byte other than 1 to 3.

@@ -26,7 +26,7 @@ Public Class AP_frmEmailDefault
         End With
 
         MenuAllow.IsEdit = True 'Cho phép sửa
-        iStatus = eStatus.View 'Để ở trạng thái xem
+        iStatus = JS_Status.View 'Để ở trạng thái xem
     End Sub
 
     ''' <summary>
@@ -54,7 +54,7 @@ Public Class AP_frmEmailDefault
 
     Private Sub ClickEdit(sender As System.Object, e As System.EventArgs) Handles JS_ActionBar1.ClickEdit
 
-        iStatus = eStatus.Edit 'Thay đổi trạng thái form
+        iStatus = JS_Status.Edit 'Thay đổi trạng thái form
 
     End Sub
 
@@ -79,7 +79,7 @@ Public Class AP_frmEmailDefault
             ' The form returns to View only after a successful save. On failure it stays in Edit,
             ' so the entries are kept.
             If .User_Save() Then
-                iStatus = eStatus.View
+                iStatus = JS_Status.View
             End If
         End With
 
@@ -90,7 +90,7 @@ Public Class AP_frmEmailDefault
     Private Sub txtEmailAddr_TextChanged(sender As Object, e As EventArgs) Handles txtEmailAddr.TextChanged
         ' DataLoad also raises this event. Returning while the status is View or lower keeps the
         ' loaded host, port and SSL values from being overwritten.
-        If iStatus <= eStatus.View Then Return
+        If iStatus <= JS_Status.View Then Return
         If Not txtEmailAddr.Enabled Then Return
         If txtEmailAddr.Text.ToString.Contains("gmail.com") Then
             txtEmailHost.Text = "smtp.gmail.com"

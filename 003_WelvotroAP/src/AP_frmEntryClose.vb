@@ -6,6 +6,24 @@ Public Class AP_frmEntryClose
     Public Property ParaFR As JS_ParaFR = New JS_ParaFR
     Public Property UniqueCol As String = "MRowID"
     Private Property iClosed As Byte
+    ''' <summary>The names other screens give ParaFR's MenuID and OptionText; GridView's checked rows are the vouchers.</summary>
+    Public Property TransID As String
+        Get
+            Return ParaFR.MenuID
+        End Get
+        Set(value As String)
+            ParaFR.MenuID = value
+        End Set
+    End Property
+    Public Property TransName As String
+        Get
+            Return ParaFR.OptionText
+        End Get
+        Set(value As String)
+            ParaFR.OptionText = value
+        End Set
+    End Property
+    Public Property GridView As JS_GridView
 
     Private Sub Me_Load(sender As Object, e As EventArgs) Handles Me.Load
         grbCL.Text = "Nghiệp vụ: " & ParaFR.OptionText
@@ -23,6 +41,7 @@ Public Class AP_frmEntryClose
         JS_WaitFormClose()
     End Sub
     Private Function RunSP() As Boolean
+        If GridView IsNot Nothing Then ParaFR.SessionID = ListPrt(ParaFR.MenuID, GridView, "", UniqueCol)
         With JS_SVR
             .SqlCmdType = CommandType.StoredProcedure
             .SqlText = "AP_spEntryBar_Close"

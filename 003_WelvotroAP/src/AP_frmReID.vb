@@ -15,6 +15,15 @@ Public Class AP_frmReID
     Property EntryID2 As String
     Property IsParent As Boolean
     Property IsAuto As Boolean
+    ''' <summary>The longest new number the voucher's own box takes (as on CL_frmReID).</summary>
+    Property MaxLen As Integer
+        Get
+            Return txtEntryID2.Properties.MaxLength
+        End Get
+        Set(value As Integer)
+            txtEntryID2.Properties.MaxLength = value
+        End Set
+    End Property
 
     Private Function BefSave() As Boolean
         If JS_ErrorValidate(txtEntryID2, "") Then Return False

@@ -7,6 +7,15 @@ Public Class AP_frmShowData
     Public Property Msg As String
     Public Property Data As Object
     Public Property CanIgnore As Boolean
+    ''' <summary>The name other screens give CanIgnore.</summary>
+    Public Property CanCancel As Boolean
+        Get
+            Return CanIgnore
+        End Get
+        Set(value As Boolean)
+            CanIgnore = value
+        End Set
+    End Property
     Public Property Result As Byte
 #End Region
 

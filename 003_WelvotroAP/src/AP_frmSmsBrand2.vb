@@ -7,6 +7,15 @@ Public Class AP_frmSmsBrand2
 #Region "Process"
 
     Private Property Brand As New AP_clsSmsBrand
+    ''' <summary>The receiver's number (the name other screens give ParaFR.CustomText); set it after MenuAllow.</summary>
+    Public Property Receiver As String
+        Get
+            Return MenuAllow.ParaFR.CustomText
+        End Get
+        Set(value As String)
+            MenuAllow.ParaFR.CustomText = value
+        End Set
+    End Property
 
     Private Sub Me_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Me.MenuAllow.ParaFR.OptionText = Replace(Me.MenuAllow.ParaFR.OptionText, ",", ".")

@@ -6,6 +6,27 @@ Public Class CL_frmLock
     Public Property GridView As JS_GridView
     Public Property GridBand As JS_GridBand
     Private Property IsLocked As Boolean
+    ''' <summary>
+    ''' The list's menu code, for callers that hand no MenuAllow: the user's rights on it are read
+    ''' here, in the login branch.
+    ''' </summary>
+    Public Property CLID As String
+        Get
+            Return MenuAllow.MenuID
+        End Get
+        Set(value As String)
+            MenuAllow = New JS_MenuAllow With {.MenuID = value, .UserID = JS_LoginID, .BranchID = JS_BranchID}
+            MenuAllow.AllowGet()
+        End Set
+    End Property
+    Public Property CLName As String
+        Get
+            Return MenuAllow.MenuName
+        End Get
+        Set(value As String)
+            MenuAllow.MenuName = value
+        End Set
+    End Property
 
     Private Sub Me_Load(sender As Object, e As EventArgs) Handles Me.Load
         iStatus = 3

@@ -19,6 +19,15 @@ Imports Welvotro.Libs
 Imports Welvotro.SVR
 
 Public Module Func
+    ''' <summary>The names other screens give the form states of JS_Status.</summary>
+    Public Class AP_Enum
+        Public Enum StatusHeader
+            None = JS_Status.None
+            View = JS_Status.View
+            Add = JS_Status.Add
+            Edit = JS_Status.Edit
+        End Enum
+    End Class
 
 #Region "Danh sách in"
     ''' <summary>
@@ -127,17 +136,17 @@ Public Module Func
     Public Sub AP_ShowTaskPanel(task As AP_clsTasks)
         ' All three panel helpers do nothing when no main form exists.
         If JS_MainForm Is Nothing Then Exit Sub
-        If JS_MainForm IsNot Nothing Then JS_MainForm.ShowTask(task)
+        If JS_MainForm IsNot Nothing Then CObj(JS_MainForm).ShowTask(task)
     End Sub
 
     Public Sub AP_ShowEntryPanel(para As JS_ParaFR, dockObj As Object)
         If JS_MainForm Is Nothing Then Exit Sub
-        If JS_MainForm IsNot Nothing Then JS_MainForm.ShowEntry(para, dockObj)
+        If JS_MainForm IsNot Nothing Then CObj(JS_MainForm).ShowEntry(para, dockObj)
     End Sub
 
     Public Sub AP_ShowEntryMsg(para As JS_ParaFR, dockObj As Object)
         If JS_MainForm Is Nothing Then Exit Sub
-        If JS_MainForm IsNot Nothing Then JS_MainForm.ShowMsg(para, dockObj)
+        If JS_MainForm IsNot Nothing Then CObj(JS_MainForm).ShowMsg(para, dockObj)
     End Sub
 
     ''' <summary>
@@ -153,10 +162,15 @@ Public Module Func
                 Case "ErrorPrt"
                     msg = "Dữ liệu nặng, Anh/Chị hãy chọn thứ cần in, đừng in tất cả."
             End Select
-            JS_MainForm.SetMsg = msg
+            CObj(JS_MainForm).SetMsg = msg
         End If
         Return msg
     End Function
+
+    ''' <summary>The main window's status line shows msg (the same as AP_ShowAlertPanel).</summary>
+    Public Sub AP_ShowStatusText(msg As String)
+        AP_ShowAlertPanel(msg)
+    End Sub
 
     Public Sub AP_ShowItemBal(sessionID As String, transID As String)
         With New AP_frmItemInstant
@@ -300,7 +314,7 @@ Public Module Func
 #End Region
 
 #Region "Dev Utils"
-    Public Function AP_DataErr(sessionID As String, transID As String, branchID As String, entryDate As Date, signalID As String, iSave As Byte) As DataTable
+    Public Function AP_DataErr(sessionID As String, transID As String, branchID As String, entryDate As Date, Optional signalID As String = "", Optional iSave As Byte = 0) As DataTable
         With JS_SVR
             .SqlCmdType = CommandType.StoredProcedure
             .SqlText = "CZ_spDataError_Get"
@@ -345,6 +359,16 @@ Public Module Func
         Return False
 
     End Function
+
+    ''' <summary>Writes one line of the audit log (AP_clsAuditLog) for the logged-in user.</summary>
+    Public Sub AP_AuditLog(menuID As String, actionID As String, mRowID As String, entryID As String, entryValue As Decimal)
+        AP_AuditLog(menuID, actionID, mRowID, entryID, "", entryValue)
+    End Sub
+    Public Sub AP_AuditLog(menuID As String, actionID As String, mRowID As String, entryID As String, notes As String, entryValue As Decimal)
+        With New AP_clsAuditLog With {.MenuID = menuID, .ActionID = actionID, .MRowID = mRowID, .EntryID = entryID, .Notes = notes, .EntryValue = entryValue}
+            .DataSave()
+        End With
+    End Sub
 
     Public Sub YY_ActionLogs(para As JS_ParaFR)
         With New YY_clsAction

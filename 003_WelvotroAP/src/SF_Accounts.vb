@@ -78,6 +78,14 @@ Public Class SF_Accounts
         Dim AccSet As New AccountInput With {.type = type, .from = from, .to = [to]}
         Return JsonConvert.SerializeObject(AccSet)
     End Function
+    ''' <summary>
+    ''' The form CZ_frmApiSF calls: the reply comes back through getJson and the number of records it
+    ''' held is returned (0 when the call failed).
+    ''' </summary>
+    Public Function AccountGet(ByRef getJson As String) As Integer
+        If Not AccountGet("", getJson) Then Return 0
+        Return CInt(Val(JsonConvert.DeserializeObject(Of AccountOutput)(getJson).total))
+    End Function
     Public Function AccountGet(ByRef setJson As String, ByRef getJson As String) As Boolean
         AccountGet = False
 

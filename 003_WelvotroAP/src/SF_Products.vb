@@ -161,6 +161,14 @@ Public Class SF_Products
         Return JSONext
     End Function
 
+    ''' <summary>
+    ''' The form CZ_frmApiSF calls: the reply comes back through getJson and the number of records it
+    ''' held is returned (0 when the call failed).
+    ''' </summary>
+    Public Function ProductGet(ByRef getJson As String) As Integer
+        If Not ProductGet("", getJson) Then Return 0
+        Return CInt(Val(JsonConvert.DeserializeObject(Of ProductOutput)(getJson).total))
+    End Function
     Public Function ProductGet(ByRef setJson As String, ByRef getJson As String) As Boolean
         Dim result As Boolean = False
         Dim SFTK As New SF_Token

@@ -35,6 +35,14 @@ Public Class SF_SalesOrder
    End Function
 
    ''' <summary>
+   ''' The form CZ_frmApiSF calls: the reply comes back through getJson and the number of records it
+   ''' held is returned (0 when the call failed).
+   ''' </summary>
+   Public Function SalesOrderGet(ByRef getJson As String) As Integer
+       If Not SalesOrderGet("", getJson) Then Return 0
+       Return CInt(Val(JsonConvert.DeserializeObject(Of SalesOrderOutput)(getJson).total))
+   End Function
+   ''' <summary>
    ''' getJson must not be Nothing on entry, since Equals is called on it. On return it holds the
    ''' raw response body, and setJson holds the request body that was sent.
    ''' </summary>

@@ -15,7 +15,7 @@ Public Class AP_frmAuto
     Private Sub GridViewDetail()
         Dim Grid As New JS_GridLayout
         Dim ccbSystem As JS_ComboX
-        Dim cls As AP.AP_cmbSystemList
+        Dim cls As CL.AP_cmbSystemList
 
         With Grid
             .GridID = "APAD"
@@ -33,7 +33,7 @@ Public Class AP_frmAuto
         End With
 
         ccbSystem = TryCast(dgvViewDetail.Columns.Item("iAuto").ColumnEdit, JS_ComboX)
-        cls = New AP.AP_cmbSystemList
+        cls = New CL.AP_cmbSystemList
         With cls
             .ComboX = ccbSystem
             .FilterID = "iAuto"

@@ -60,7 +60,7 @@ Public Class BM_frmPurchase
             .DataLoad()
         End With
 
-        Dim cmbSystem As New AP.AP_cmbSystemList
+        Dim cmbSystem As New CL.AP_cmbSystemList
         With cmbSystem
             .Combo = cmbApplyID
             .FilterID = "BMS"

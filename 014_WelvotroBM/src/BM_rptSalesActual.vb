@@ -154,7 +154,7 @@ Public Class BM_rptSalesActual
 #Region " 2. Event ------------------------------------------------------------------------------------"
 
     Private Sub Me_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        Dim iAP As New AP.AP_cmbSystemList
+        Dim iAP As New CL.AP_cmbSystemList
         With iAP
             .Combo = cmbApplyID
             .FilterID = "BMS"

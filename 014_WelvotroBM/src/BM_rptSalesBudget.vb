@@ -133,7 +133,7 @@ Public Class BM_rptSalesBudget
     End Function
 #Region "Load, Click"
     Private Sub Me_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        With New AP.AP_cmbSystemList
+        With New CL.AP_cmbSystemList
             .Combo = cmbApplyID
             .FilterID = "BMS"
             .DataLoad()

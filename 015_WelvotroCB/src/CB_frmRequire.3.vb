@@ -535,7 +535,7 @@ Partial Public Class CB_frmRequire
         If iStatus <> 1 Then Return
         Select Case e.Button.Properties.Tag
             Case "Task"
-                Dim _o As New AP_clsTask
+                Dim _o As New AP_clsTasks
                 With _o
                     .MenuID = MenuAllow.MenuID
                     .MRowID = txtMRowID.Text

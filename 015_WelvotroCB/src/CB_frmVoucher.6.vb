@@ -221,7 +221,7 @@ Partial Public Class CB_frmVoucher
         If iStatus <> 1 Then Exit Sub
         Select Case e.Button.Properties.Tag
             Case "Task"
-                Dim taskPanel As New AP_clsTask
+                Dim taskPanel As New AP_clsTasks
                 With taskPanel
                     .MenuID = MenuAllow.MenuID
                     .MRowID = txtMRowID.Text

@@ -27,7 +27,7 @@ Public Class AP_cmbSystemList
         If JS_dtSystem Is Nothing Then SysLoad()
         ' Equals compares case-sensitively despite Option Compare Text. A FilterID of Nothing
         ' matches no row and gives an empty list. A row whose FilterID is null throws.
-        Dim dt As DataTable = JS_Linq2Table(From row In JS_dtSystem Where row.Field(Of String)("FilterID").Equals(FilterID) Select row, JS_dtSystem)
+        Dim dt As DataTable = JS_Linq2Table((From row In JS_dtSystem Where row.Field(Of String)("FilterID").Equals(FilterID) Select row), JS_dtSystem)
         ' Under Option Compare Text this Select Case ignores case, unlike the filter above.
         Select Case FilterID
             Case "iData"

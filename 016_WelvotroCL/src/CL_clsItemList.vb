@@ -566,7 +566,8 @@ Public Class CL_clsItemList
                 .Msg = "Đã có mã hàng trùng thuộc tính với mặt hàng đang tạo." & vbCrLf & "Anh/Chị vui lòng kiểm tra lại."
                 .Data = Temp
                 .CanCancel = True
-                If .ShowDialog() = DialogResult.OK Then PropCheck = False
+                .ShowDialog()
+                If .Result = 2 Then PropCheck = False
             End With
         End If
     End Function

@@ -94,8 +94,8 @@ Public Class CL_clsVatList
     Public Sub ListImp()
         With JS_SVR : .SqlCmdType = CommandType.StoredProcedure : .SqlText = "CL_spVatList_Imp"
             .SqlParaClear()
-            .SqlParaAdd("@CreatorID", JS_LoginID())
-            .SqlParaAdd("@OutputName", JS_OutputName())
+            .SqlParaAdd("@CreatorID", JS_LoginID)
+            .SqlParaAdd("@OutputName", JS_OutputName)
             ListData = .ReturnDataTable
             ListBind.DataSource = ListData
         End With

@@ -75,8 +75,8 @@ Public Class CL_clsZoneList
     Public Sub ListImp()
         With JS_SVR : .SqlCmdType = CommandType.StoredProcedure : .SqlText = "CL_spZoneList_Imp"
             .SqlParaClear()
-            .SqlParaAdd("@CreatorID", JS_LoginID())
-            .SqlParaAdd("@OutputName", JS_OutputName())
+            .SqlParaAdd("@CreatorID", JS_LoginID)
+            .SqlParaAdd("@OutputName", JS_OutputName)
             ListData = .ReturnDataTable
             ListBind.DataSource = ListData
         End With

@@ -104,7 +104,7 @@ Public Class CL_frmAccountList
         Dim BranchList As New AD.AD_cmbBranchList
         Dim BankAcno As CL_cmbBankAcno
         Dim ForgList As CL_cmbForgList
-        Dim SystemList As AP.AP_cmbSystemList
+        Dim SystemList As CL.AP_cmbSystemList
 
         With BranchList
             .MenuID = MenuAllow.MenuID
@@ -129,7 +129,7 @@ Public Class CL_frmAccountList
             .DataLoad()
         End With
 
-        SystemList = New AP.AP_cmbSystemList
+        SystemList = New CL.AP_cmbSystemList
         With SystemList
             .Combo = cmbiAccount
             .FilterID = "iAccount"

@@ -17,7 +17,7 @@ Public Class CL_frmAuto
     Private Sub GridViewDetail()
         Dim _GridLayout As New Libs.JS_GridLayout
         Dim _cmbAutoType As Libs.JS_ComboX
-        Dim _cmbSystemList As AP.AP_cmbSystemList
+        Dim _cmbSystemList As CL.AP_cmbSystemList
 
         With _GridLayout
             ' The "D" suffix keeps the detail grid layout separate from the list layout.
@@ -32,7 +32,7 @@ Public Class CL_frmAuto
         dgvViewDetail.OptionsCustomization.AllowSort = False
 
         _cmbAutoType = TryCast(dgvViewDetail.Columns("AutoType").ColumnEdit, Libs.JS_ComboX)
-        _cmbSystemList = New AP.AP_cmbSystemList
+        _cmbSystemList = New CL.AP_cmbSystemList
         With _cmbSystemList
             .ComboX = _cmbAutoType
             .FilterID = "AutoType"

@@ -185,7 +185,7 @@ Public Class CL_frmItemGrp
             .Where = "((IsLocked=0) AND (iStore NOT IN (2,3,4)))"
             .DataGet()
         End With
-        With New AP.AP_cmbSystemList
+        With New CL.AP_cmbSystemList
             .Combo = cmbiItem
             .FilterID = "iItem"
             .DataLoad()

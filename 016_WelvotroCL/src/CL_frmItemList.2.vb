@@ -18,7 +18,6 @@ Partial Public Class CL_frmItemList
 
     Private Property List As New CL_clsItemList
 
-    Private Property IsCalculating As Boolean = False
     Private Property ItemCalcEdit() As New Libs.JS_CalcEditX
     Private Property ItemButtonEdit() As New DevExpress.XtraEditors.Repository.RepositoryItemButtonEdit
 

@@ -10,8 +10,6 @@ Imports Welvotro.SVR
 Partial Public Class CL_frmItemList
     Inherits Libs.JS_Form
 
-    Private Property List As CL_clsItemList
-    Private Property IsCalculating As Boolean
 
     ''' <summary>
     ''' Sets up the item list grid: fills its container, applies the band layout for this screen's

@@ -340,7 +340,7 @@ Partial Public Class CL_frmItemList
         cmbItemPlanID.DataLoad()
 
         'System
-        Dim cmbiItem As New Welvotro.AP.AP_cmbSystemList With {.Combo = Me.cmbiItem, .FilterID = "iItem"}
+        Dim cmbiItem As New Welvotro.CL.AP_cmbSystemList With {.Combo = Me.cmbiItem, .FilterID = "iItem"}
         cmbiItem.DataLoad()
 
 

@@ -12,7 +12,6 @@ Imports DevExpress.XtraTab.ViewInfo
 Partial Public Class CL_frmItemList
     Inherits JS_Form
 
-    Private List As CL_clsItemList
 
     ''' <summary>
     ''' Every factor of zero is reset to 1 before the 1 / factor divisions below, so they never

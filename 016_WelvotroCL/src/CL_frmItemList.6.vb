@@ -4,7 +4,6 @@ Imports Welvotro.Libs
 Partial Public Class CL_frmItemList
     Inherits Welvotro.Libs.JS_Form
 
-    Private Property List As CL_clsItemList
     Private Sub JS_ActionBar1_StatusChanged(ByVal Sender As Object, ByVal e As EventArgs) Handles JS_ActionBar1.StatusChanged
         If iStatus > 1 Then tabList.SelectedTabPage = pageItem
         dgcList.Enabled = CanClose
@@ -100,7 +99,7 @@ Partial Public Class CL_frmItemList
             Case "Task"
                 ' Tasks open only for a saved item being viewed, keyed by its ItemID.
                 If iStatus <> EnumStatus.View Then Exit Sub
-                Dim clsTask As New AP.AP_clsTask
+                Dim clsTask As New AP.AP_clsTasks
                 With clsTask
                     .MenuID = MenuAllow.MenuID
                     .MRowID = Me.txtItemID.Text
@@ -123,7 +122,7 @@ Partial Public Class CL_frmItemList
                     ' the list.
                     btnLock.Enabled = (iStatus = EnumStatus.View) AndAlso (MenuAllow.IsEdit) AndAlso (dgbList.CheckSelection.SelectedCount > 0)
                     btnReg.Enabled = MenuAllow.IsEdit
-                    btnReg.Visible = (AP.AP_Shared.SetupAD.CZID.Equals("MEY")) Or (JS_IsWelvotro())
+                    btnReg.Visible = (AP.AP_Shared.SetupAD.CZID.Equals("MEY")) Or (JS_IsWelvotro)
                 End If
                 flpTool.Options.CloseOnOuterClick = True
         End Select
@@ -173,8 +172,6 @@ Partial Public Class CL_frmItemList
         flpTool.Options.CloseOnOuterClick = True
     End Sub
 
-    Private Property ItemCalcEdit As JS_CalcEditX
-    Private Property ItemButtonEdit As DevExpress.XtraEditors.Repository.RepositoryItemButtonEdit
     Private Sub GridPro()
         dgcPro.Dock = DockStyle.Fill
         Dim obj As New Libs.JS_GridLayout

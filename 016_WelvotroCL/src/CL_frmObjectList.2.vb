@@ -8,7 +8,6 @@ Partial Public Class CL_frmObjectList
     Inherits Welvotro.Libs.JS_Form
 
 #Region "Khai báo"
-    Private Property List As CL_clsObjectList
 #End Region 'Khai báo
 
 #Region "Grid"

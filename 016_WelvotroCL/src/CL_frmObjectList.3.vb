@@ -7,7 +7,6 @@ Imports Welvotro.AD
 Partial Public Class CL_frmObjectList
     Inherits Welvotro.Libs.JS_Form
 
-    Private WithEvents List As CL_clsObjectList
 #Region "Grid"
     Private Sub dgvList_KeyDown(sender As Object, e As KeyEventArgs) Handles dgvList.KeyDown
         ' When the form is opened as a picker (Modal), Enter returns the current code through
@@ -372,7 +371,7 @@ Partial Public Class CL_frmObjectList
             Case "Task"
                 ' Tasks open only for a saved record in browse mode.
                 If iStatus <> 1 Then Exit Sub
-                Dim ts As New AP.AP_clsTask
+                Dim ts As New AP.AP_clsTasks
                 With ts
                     .MenuID = MenuAllow.MenuID
                     .MRowID = txtObjectID.Text

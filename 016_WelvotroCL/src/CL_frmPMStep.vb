@@ -40,7 +40,7 @@ Public Class CL_frmPMStep
             .FindLoad(MenuAllow.MenuID)
             .Find()
         End With
-        DockPanel1.Visibility = DevExpress.XtraBars.Docking.DockVisibility.AutoHidden
+        DockPanel1.Visibility = DevExpress.XtraBars.Docking.DockVisibility.AutoHide
         'Panel Control 
         txtStepID.DataBindings.Add(New Binding("Text", List.ListBind, "StepID", True))
         txtStepName1.DataBindings.Add(New Binding("Text", List.ListBind, "StepName1", True))

@@ -16,7 +16,7 @@ Public Class CL_frmPRTypeList
     End Sub
 
     Private Sub LoadCombo()
-        Dim cmbList As AP.AP_cmbSystemList = New AP.AP_cmbSystemList()
+        Dim cmbList As CL.AP_cmbSystemList = New CL.AP_cmbSystemList()
         With cmbList
             .Combo = cmbiPRType
             .FilterID = "iPRType"

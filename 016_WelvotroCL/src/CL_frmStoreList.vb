@@ -24,7 +24,7 @@ Public Class CL_frmStoreList
             .iMRP = 1
             .DataLoad()
         End With
-        With New AP.AP_cmbSystemList
+        With New CL.AP_cmbSystemList
             .Combo = cmbiStore
             .FilterID = "iStore"
             .DataLoad()

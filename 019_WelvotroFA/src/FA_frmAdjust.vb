@@ -117,21 +117,21 @@ Public Class FA_frmAdjust
             .DataLoad()
         End With
         
-        Dim Obj4 = New AP_cmbSystemList
+        Dim Obj4 = New CL.AP_cmbSystemList
         With Obj4
             .Combo = cmbiData
             .FilterID = "iData"
             .DataLoad()
         End With
 
-        Dim Obj5 = New AP_cmbSystemList
+        Dim Obj5 = New CL.AP_cmbSystemList
         With Obj5
             .Combo = cmbiApp
             .FilterID = "iApp"
             .DataLoad()
         End With
 
-        Dim Obj6 = New AP_cmbSystemList
+        Dim Obj6 = New CL.AP_cmbSystemList
         With Obj6
             .Combo = cmbiClosed
             .FilterID = "iClosed"
@@ -670,7 +670,7 @@ Public Class FA_frmAdjust
         Select Case e.Button.Properties.Tag
             Case "Task"
 
-                Dim Obj As New AP_clsTask
+                Dim Obj As New AP_clsTasks
                 With Obj
                     .MenuID = MenuAllow.MenuID
                     .MRowID = Me.txtMRowID.Text

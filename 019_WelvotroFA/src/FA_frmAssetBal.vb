@@ -64,9 +64,9 @@ Public Class FA_frmAssetBal
     Private Sub ComboLoad()
         Dim _BranchID As New AD.AD_cmbBranchList
         Dim _ObjectID = New CL.CL_cmbObjectList
-        Dim _cmb1 = New AP.AP_cmbSystemList
-        Dim _cmb2 = New AP.AP_cmbSystemList
-        Dim _cmb3 = New AP.AP_cmbSystemList
+        Dim _cmb1 = New CL.AP_cmbSystemList
+        Dim _cmb2 = New CL.AP_cmbSystemList
+        Dim _cmb3 = New CL.AP_cmbSystemList
 
         With _BranchID
             .MenuID = MenuAllow.MenuID
@@ -580,7 +580,7 @@ Public Class FA_frmAssetBal
 
         Select Case e.Button.Properties.Tag
             Case "Task"
-                Dim Info As New AP.AP_clsTask
+                Dim Info As New AP.AP_clsTasks
 
                 With Info
                     .MenuID = MenuAllow.MenuID

@@ -278,7 +278,7 @@ NextMove:
         If iStatus = 1 Then
             Select Case e.Button.Properties.Tag
                 Case "Task"
-                    Dim TaskCall As New AP_clsTask
+                    Dim TaskCall As New AP_clsTasks
                     With TaskCall
                         .MenuID = MenuAllow.MenuID
                         .MRowID = txtMRowID.Text

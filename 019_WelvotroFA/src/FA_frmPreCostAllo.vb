@@ -109,19 +109,19 @@ Public Class FA_frmPreCostAllo
             .DataLoad()
         End With
 
-        With New AP.AP_cmbSystemList
+        With New CL.AP_cmbSystemList
             .Combo = cmbiData
             .FilterID = "iData"
             .DataLoad()
         End With
 
         '.iApp
-        With New AP.AP_cmbSystemList
+        With New CL.AP_cmbSystemList
             .Combo = cmbiApp
             .FilterID = "iApp"
             .DataLoad()
         End With
-        With New AP.AP_cmbSystemList
+        With New CL.AP_cmbSystemList
             .Combo = cmbiClosed
             .FilterID = "iClosed"
             .DataLoad()
@@ -486,7 +486,7 @@ Public Class FA_frmPreCostAllo
         If iStatus <> 1 Then Exit Sub
         Select Case e.Button.Properties.Tag
             Case "Task"
-                AP_ShowTaskPanel(New AP_clsTask With {
+                AP_ShowTaskPanel(New AP_clsTasks With {
                                      .MenuID = MenuAllow.MenuID,
                                      .MRowID = txtMRowID.Text,
                                      .EntryID = txtDocumentID.Text})

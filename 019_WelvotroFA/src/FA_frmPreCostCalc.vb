@@ -51,7 +51,7 @@ Public Class FA_frmPreCostCalc
             .DataLoad()
         End With
 
-        Dim v_cmbiData As AP.AP_cmbSystemList = New AP.AP_cmbSystemList
+        Dim v_cmbiData As CL.AP_cmbSystemList = New CL.AP_cmbSystemList
         With v_cmbiData
             .Combo = cmbiData
             .FilterID = "iData"

@@ -303,7 +303,7 @@ L0:
         Dim sTag As Object = e.Button.Properties.Tag
 
         If sTag = "Task" Then
-            Dim clsTask As New AP_clsTask
+            Dim clsTask As New AP_clsTasks
             With clsTask
                 .MenuID = MenuAllow.MenuID
                 .MRowID = txtMRowID.Text

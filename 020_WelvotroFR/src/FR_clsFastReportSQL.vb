@@ -102,7 +102,7 @@ Public Class FR_clsFastReportSQL
             dr = ListData.NewRow
             ' This row is never added to ListData, so callers still get a row when nothing is
             ' selected.
-            SV.Libs.JS_FixNull(dr)
+            JS_Data.JS_FixNull(dr)
         Else
             dr = ListData.Rows(ListBind.Position)
             ' A deleted or detached row at the current position is committed away, then the lookup

@@ -1,10 +1,10 @@
-Public Module MenuFR
+Public Class MenuFR
 
 #Region "100-100-前台显示并打印托单"
     ''' <summary>
     ''' 积算云：前台显示并打印托单  
     ''' </summary>
-    Public Sub ReportShow(_ParaFR As Welvotro.Libs.JS_ParaFR)
+    Public Shared Sub ReportShow(_ParaFR As Welvotro.Libs.JS_ParaFR)
         With New FR_frmMaster
             .ParaFR = _ParaFR
             ' Set before Show so the form opens inside the main window, not as a separate window.
@@ -14,7 +14,7 @@ Public Module MenuFR
             .Focus()
         End With
     End Sub
-    Public Sub WordShow(_ParaFR As Welvotro.Libs.JS_ParaFR)
+    Public Shared Sub WordShow(_ParaFR As Welvotro.Libs.JS_ParaFR)
         With New FR_frmWordPrint
             .ParaFR = _ParaFR
             .MdiParent = Welvotro.Libs.JS_Common.JS_MainForm
@@ -26,7 +26,7 @@ Public Module MenuFR
     ''' <summary>
     ''' 交易聚类功能
     ''' </summary>
-    Public Sub PivotShow(_Pivot As FR_clsPivot)
+    Public Shared Sub PivotShow(_Pivot As FR_clsPivot)
         ' With IsUseFtp set, a modal list dialog blocks until closed; otherwise PivotAdd runs
         ' directly.
         If _Pivot.IsUseFtp Then
@@ -39,4 +39,4 @@ Public Module MenuFR
         End If
     End Sub
 #End Region
-End Module
+End Class

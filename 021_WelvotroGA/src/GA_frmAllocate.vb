@@ -314,7 +314,7 @@ Public Class GA_frmAllocate
         Select Case e.Button.Properties.Tag
 
             Case "Task"
-                Dim _Task As New AP_clsTask
+                Dim _Task As New AP_clsTasks
                 With _Task
                     .MenuID = MenuAllow.MenuID
                     .MRowID = txtMRowID.Text

@@ -57,7 +57,7 @@ Partial Public Class GA_frmEntry : Inherits JS_Form
         Dim Tag As Object = e.Button.Properties.Tag
 
         If Tag = "Task" Then ' Add task
-            Dim obj As New AP_clsTask
+            Dim obj As New AP_clsTasks
             With obj
                 .MenuID = MenuAllow.MenuID
                 .MRowID = txtMRowID.Text

@@ -61,7 +61,7 @@ Public Class GA_frmReRank
             .DataLoad()
         End With
         '--------------------------
-        With New AP_cmbSystemList
+        With New CL.AP_cmbSystemList
             .Combo = cmbiData
             .FilterID = "iData"
             .DataLoad()

@@ -30,7 +30,7 @@ Public Class HK_frmCollect
             .DataLoad()
         End With
 
-        With New AP.AP_cmbSystemList
+        With New CL.AP_cmbSystemList
             .Combo = cmbPeriodic
             .FilterID = "Periodic"
             .DataLoad()

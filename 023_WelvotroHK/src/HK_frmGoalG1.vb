@@ -63,7 +63,7 @@ Public Class HK_frmGoalG1 : Inherits Libs.JS_Form
             .DataLoad()
         End With
 
-        Dim SystemList As New AP.AP_cmbSystemList
+        Dim SystemList As New CL.AP_cmbSystemList
         With SystemList
             .Combo = cmbPeriodic
             .FilterID = "Periodic" ' Y/H/Q/M

@@ -29,21 +29,21 @@ Public Class HK_frmIndex4
             .Combo = cmbIndex3ID : .Where = " WHERE (I3.IsLocked=0)" : .DataLoad()
         End With
 
-        With New AP_cmbSystemList
+        With New CL.AP_cmbSystemList
             .Combo = cmbPeriodic : .FilterID = "Periodic" : .DataLoad()
         End With
 
-        With New AP_cmbSystemList
+        With New CL.AP_cmbSystemList
             .Combo = cmbTrend : .FilterID = "Trend" : .DataLoad()
         End With
 
-        With New AP_cmbSystemList
+        With New CL.AP_cmbSystemList
             .Combo = cmbMultiRule : .FilterID = "HKI4M" : .DataLoad()
         End With
-        With New AP_cmbSystemList
+        With New CL.AP_cmbSystemList
             .Combo = cmbValueRule : .FilterID = "HKI4V" : .DataLoad()
         End With
-        With New AP_cmbSystemList
+        With New CL.AP_cmbSystemList
             .Combo = cmbScoreRule : .FilterID = "HKI4S" : .DataLoad()
         End With
         With JS_FindBar1

@@ -49,7 +49,7 @@ Public Class HK_frmResultG1
         End With
         objBranch = Nothing
 
-        Dim objPeriodic As New AP.AP_cmbSystemList
+        Dim objPeriodic As New CL.AP_cmbSystemList
         With objPeriodic
             .Combo = cmbPeriodic
             .FilterID = "Periodic"

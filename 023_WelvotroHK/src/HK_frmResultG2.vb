@@ -53,7 +53,7 @@ Public Class HK_frmResultG2
         End With
         ''----------------------------------------
         '' Combo Loại đánh giá
-        Dim _Periodic As New AP.AP_cmbSystemList
+        Dim _Periodic As New CL.AP_cmbSystemList
         With _Periodic
             .Combo = cmbPeriodic
             .FilterID = "Periodic"

@@ -112,11 +112,11 @@ Partial Public Class MM_frmMaster : Inherits JS_Form
         End With
         C = Nothing
 
-        Dim C0 As New AP.AP_cmbSystemList
+        Dim C0 As New CL.AP_cmbSystemList
         With C0 : .Combo = cmbiApp : .FilterID = "iApp" : .DataLoad() : End With
         C0 = Nothing
 
-        Dim C1 As New AP.AP_cmbSystemList
+        Dim C1 As New CL.AP_cmbSystemList
         With C1 : .Combo = cmbiClosed : .FilterID = "iClosed" : .DataLoad() : End With
         C1 = Nothing
     End Sub

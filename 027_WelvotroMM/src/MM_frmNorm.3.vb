@@ -43,8 +43,8 @@ Partial Public Class MM_frmNorm
                 ' A task can only be opened once a version is chosen in cmbVerID.
                 If cmbVerID.Text.Equals("") Then Exit Sub
 
-                Dim tsk As AP.AP_clsTask
-                tsk = New AP.AP_clsTask With {.MenuID = MenuAllow.MenuID, .MRowID = txtMRowID.Text, .EntryID = txtFItemID.Text}
+                Dim tsk As AP.AP_clsTasks
+                tsk = New AP.AP_clsTasks With {.MenuID = MenuAllow.MenuID, .MRowID = txtMRowID.Text, .EntryID = txtFItemID.Text}
                 Call AP_ShowTaskPanel(tsk)
             Case "Status"
                 If tabList.SelectedTabPage Is pageList Then Exit Sub

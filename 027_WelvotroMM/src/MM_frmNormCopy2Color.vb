@@ -38,7 +38,7 @@ Public Class MM_frmNormCopy2Color
         End With
 
 
-        With New AP_cmbSystemList
+        With New CL.AP_cmbSystemList
             .Combo = cmbiApp
             .FilterID = "iApp"
             .DataLoad()

@@ -25,7 +25,7 @@ Public Class MM_frmNormCopy2Size
             .Listed.FilterID = "CLIZ"
         End With
 
-        With New AP.AP_cmbSystemList
+        With New CL.AP_cmbSystemList
             .Combo = cmbiApp
             .FilterID = "iApp"
             .DataLoad()

@@ -319,7 +319,7 @@ Err:
         If iStatus <> 1 Then Exit Sub
         Select Case e.Button.Properties.Tag
             Case "Task"
-                Dim iTask As New AP_clsTask
+                Dim iTask As New AP_clsTasks
                 With iTask
                     .MenuID = MenuAllow.MenuID
                     .MRowID = txtMRowID.Text

@@ -236,7 +236,7 @@ L0:
 
         Select Case e.Button.Properties.Tag
             Case "Task"
-                Dim Task As New AP_clsTask
+                Dim Task As New AP_clsTasks
                 With Task
                     .MenuID = MenuAllow.MenuID
                     .MRowID = txtMRowID.Text

@@ -338,7 +338,7 @@ Err_Qty:
         If iStatus <> 1 Then Return
         Select Case e.Button.Properties.Tag
             Case "Task"
-                Dim frm As New AP_clsTask
+                Dim frm As New AP_clsTasks
                 With frm
                     .MenuID = MenuAllow.MenuID
                     .MRowID = txtMRowID.Text

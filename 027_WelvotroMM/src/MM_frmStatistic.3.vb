@@ -227,7 +227,7 @@ Partial Public Class MM_frmStatistic
         If iStatus <> 1 Then Exit Sub
         Select Case e.Button.Properties.Tag
             Case "Task"
-                Dim tt As New AP.AP_clsTask
+                Dim tt As New AP.AP_clsTasks
                 With tt
                     .MenuID = MenuAllow.MenuID
                     .MRowID = txtMRowID.Text

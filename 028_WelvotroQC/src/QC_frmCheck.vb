@@ -101,13 +101,13 @@ Public Class QC_frmCheck
             .Where = " WHERE (IsLocked=0)"
             .DataLoad()
         End With
-        Dim cmbSystemList As New AP.AP_cmbSystemList
+        Dim cmbSystemList As New CL.AP_cmbSystemList
         With cmbSystemList
             .Combo = cmbiApp
             .FilterID = "iApp"
             .DataLoad()
         End With
-        Dim cmbSystemList1 As New AP.AP_cmbSystemList
+        Dim cmbSystemList1 As New CL.AP_cmbSystemList
         With cmbSystemList1
             .Combo = cmbiClosed
             .FilterID = "iClosed"
@@ -722,7 +722,7 @@ Public Class QC_frmCheck
         If iStatus <> 1 Then Exit Sub
         Select Case e.Button.Properties.Tag
             Case "Task"
-                Dim Task As New AP.AP_clsTask
+                Dim Task As New AP.AP_clsTasks
                 With Task
                     .MenuID = MenuAllow.MenuID
                     .MRowID = txtMRowID.Text

@@ -1,0 +1,44 @@
+-- The header of the document an action bar edits (JS_EntryInfo): found by MRowID in the tables of the TransID's module that carry MRowID, BranchID, DocumentDate and CreatorID.
+
+DELIMITER //
+
+CREATE PROCEDURE AP_spActionBarGet(IN TransID VARCHAR(20), IN MRowID VARCHAR(50), IN LoginID VARCHAR(20))
+BEGIN
+    DECLARE done INT DEFAULT 0;
+    DECLARE tName VARCHAR(64);
+    DECLARE tCols TEXT;
+    DECLARE cur CURSOR FOR
+        SELECT c.TABLE_NAME, GROUP_CONCAT(c.COLUMN_NAME)
+          FROM information_schema.COLUMNS c JOIN information_schema.TABLES t ON t.TABLE_SCHEMA = c.TABLE_SCHEMA AND t.TABLE_NAME = c.TABLE_NAME
+         WHERE c.TABLE_SCHEMA = DATABASE() AND t.TABLE_TYPE = 'BASE TABLE' AND c.TABLE_NAME LIKE CONCAT(LEFT(IFNULL(TransID, ''), 2), '\_tbl%')
+           AND c.COLUMN_NAME IN ('MRowID', 'BranchID', 'DocumentDate', 'CreatorID', 'iApp', 'iClosed', 'Inherited')
+         GROUP BY c.TABLE_NAME
+        HAVING SUM(c.COLUMN_NAME IN ('MRowID', 'BranchID', 'DocumentDate', 'CreatorID')) = 4
+         ORDER BY c.TABLE_NAME;
+    DECLARE CONTINUE HANDLER FOR NOT FOUND SET done = 1;
+    DROP TEMPORARY TABLE IF EXISTS AP_tmpActionBar;
+    CREATE TEMPORARY TABLE AP_tmpActionBar (BranchID VARCHAR(10), DocumentDate DATETIME, CreatorID VARCHAR(20),
+        iApp TINYINT, iClosed TINYINT, Inherited TINYINT);
+    SET @AP_MRowID = MRowID;
+    OPEN cur;
+    find: LOOP
+        FETCH cur INTO tName, tCols;
+        IF done = 1 THEN LEAVE find; END IF;
+        SET @AP_sql = CONCAT('INSERT INTO AP_tmpActionBar SELECT d.BranchID, d.DocumentDate, d.CreatorID, ',
+            IF(FIND_IN_SET('iApp', tCols) > 0, 'd.iApp', '1'), ', ', IF(FIND_IN_SET('iClosed', tCols) > 0, 'd.iClosed', '0'), ', ',
+            IF(FIND_IN_SET('Inherited', tCols) > 0, 'd.Inherited', '0'), ' FROM `', tName, '` d WHERE d.MRowID = ? LIMIT 1');
+        PREPARE AP_stmt FROM @AP_sql;
+        EXECUTE AP_stmt USING @AP_MRowID;
+        DEALLOCATE PREPARE AP_stmt;
+        IF EXISTS (SELECT 1 FROM AP_tmpActionBar) THEN LEAVE find; END IF;
+    END LOOP;
+    CLOSE cur;
+    SELECT a.BranchID, a.DocumentDate, a.CreatorID,
+           (a.CreatorID = LoginID OR EXISTS (SELECT 1 FROM AD_tblUserList u WHERE u.UserID = LoginID AND u.IsAdmin = 1)
+            OR EXISTS (SELECT 1 FROM AD_tblUserMng m WHERE m.MngerID = LoginID AND m.UserID = a.CreatorID)) AS IsMnger,
+           a.iApp, a.iClosed, a.Inherited
+      FROM AP_tmpActionBar a;
+    DROP TEMPORARY TABLE AP_tmpActionBar;
+END //
+
+DELIMITER ;
