@@ -13,7 +13,7 @@ Imports Microsoft.CodeAnalysis.VisualBasic
 ''' Usage: Build [--all] [--prune PART...] [--part PART...] [--out DIR]
 '''   --all    compile every file, whatever its project removes; print errors by part and by name
 '''   --prune  rewrite the named parts' Compile Remove lists with the files that don't compile now
-'''   --part   print errors of the named parts only
+'''   --part   print every error of the named parts only (with --all too)
 ''' </summary>
 Module Program
 
@@ -275,8 +275,8 @@ Module Program
             If only.Count > 0 AndAlso Not only.Contains(p.Name) Then Continue For
             If list.Count = 0 Then Continue For
             Console.WriteLine($"== {p.Name}: {list.Count} errors in {list.Select(Function(d) d.Location.SourceTree?.FilePath).Distinct().Count()} files")
-            If allFiles Then Continue For
-            For Each d In list.Take(200)
+            If allFiles AndAlso only.Count = 0 Then Continue For
+            For Each d In list.Take(If(only.Count > 0, list.Count, 200))
                 Dim pos = d.Location.GetLineSpan()
                 Console.WriteLine($"{Rel(p, If(pos.Path, p.Dir))}({pos.StartLinePosition.Line + 1}): {d.Id}: {d.GetMessage()}")
             Next

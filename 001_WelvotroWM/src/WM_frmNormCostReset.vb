@@ -33,7 +33,7 @@ Public Class WM_frmNormCostReset
             .OptionsCustomization.AllowSort = True
         End With
 
-        Dim Branch = New AD_cmbBranchList
+        Dim Branch = New CL.AD_cmbBranchList
         With Branch
             .MenuID = MenuAllow.MenuID
             .Combo = cmbBranchID
@@ -42,7 +42,7 @@ Public Class WM_frmNormCostReset
             .DataLoad()
         End With
 
-        Dim Period = New AD_cmbPeriodList
+        Dim Period = New CL.AD_cmbPeriodList
         With Period
             .Combo = cmbPeriodID
             .iRange = 1
@@ -50,7 +50,7 @@ Public Class WM_frmNormCostReset
             .DataLoad()
         End With
 
-        Dim Trans = New AD_cmbTransList
+        Dim Trans = New CL.AD_cmbTransList
         With Trans
             .Combo = cmbTransID
             .Where = " WHERE (TransID IN ('SO','SI','ST','II','IE'))"

@@ -73,6 +73,12 @@ Public Class JS_ActionBar
     <Browsable(False)>
     <DesignerSerializationVisibilityAttribute(DesignerSerializationVisibility.Hidden)>
     Public Property iRange As Byte = 1
+    ''' <summary>iRange's code for all ranges (0), as CL.ADEnum.iRange.iAll.</summary>
+    Public NotInheritable Class JS_ActionBarEnum
+        Public Enum iRange As Byte
+            iAll = 0
+        End Enum
+    End Class
     Public Property AddEnable() As Boolean
         Get
             Return btnAdd.Enabled

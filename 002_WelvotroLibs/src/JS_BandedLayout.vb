@@ -341,7 +341,7 @@ Public Class JS_BandedLayout
 
     End Sub
     '' THÊM CỘT CHẠY THEO NGÀY
-    Public Sub DateColAdd(_Date1 As DateTime, _Date2 As DateTime, _IsEdit As Boolean, Optional _Type As UnboundColumnType = UnboundColumnType.Decimal, Optional _FormatStr As String = "Q", Optional _Min As Integer = -1, Optional _Max As Integer = -1, Optional _ReCol As Boolean = True)
+    Public Sub DateColAdd(_Date1 As DateTime, _Date2 As DateTime, Optional _IsEdit As Boolean = False, Optional _Type As UnboundColumnType = UnboundColumnType.Decimal, Optional _FormatStr As String = "Q", Optional _Min As Integer = -1, Optional _Max As Integer = -1, Optional _ReCol As Boolean = True)
         If _ReCol = True Then
             ' Runs backwards so removing a column does not shift the indexes still to be checked.
             ' Only columns tagged "DateCol" are removed.

@@ -29,6 +29,10 @@ Public Class JS_TextBox
         If IsASCII AndAlso AscW(e.KeyChar) > 127 Then e.Handled = True
         MyBase.OnKeyPress(e)
     End Sub
+    ''' <summary>Drops from Text the non-ASCII characters that IsASCII keeps out of typing (pasted ones).</summary>
+    Public Sub ACSII()
+        Text = New String(If(Text, "").Where(Function(c) AscW(c) <= 127).ToArray)
+    End Sub
 End Class
 
 <ToolboxItem(True)>

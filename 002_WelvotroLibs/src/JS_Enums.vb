@@ -115,4 +115,94 @@ Public Module JS_Consts
     Public Const enuAddNew As Byte = 2
     Public Const enuEdit As Byte = 3
     Public Const gStrZZZ As String = "ZZZ"
+    Public Const STATUS_EMPTY As Byte = 0
+    Public Const STATUS_SHOW As Byte = 1
+    Public Const STATUS_ADDNEW As Byte = 2
+    Public Const STATUS_EDIT As Byte = 3
 End Module
+''' <summary>More names of other versions' screens for JS_Status's codes: 0 nothing loaded, 1 viewing, 2 adding, 3 editing.</summary>
+Public NotInheritable Class Enums
+    Public Enum vbStatus As Byte
+        [Exit] = 0
+        Browse = 1
+        AddNew = 2
+        Edit = 3
+    End Enum
+End Class
+Public Enum EStatus As Byte
+    Empty = 0
+    View = 1
+    Add = 2
+    Edit = 3
+End Enum
+Public Enum Enum_Status As Byte
+    Nodata = 0
+    Normal = 1
+    ReadEdit = 3
+End Enum
+Public Enum StatusX As Byte
+    FirstNew = 0
+    Modified = 1
+    New_ = 2
+    Edit = 3
+End Enum
+Public Enum enumFormStatus As Byte
+    Browse = 1
+    Edit = 3
+End Enum
+Public Enum iSta As Byte
+    View = 1
+    Edit = 3
+End Enum
+Public Enum FORM_STATUS As Byte
+    SEARCH = 1
+End Enum
+Public Enum ActionStatus As Byte
+    VIEW = 1
+    ADD = 2
+    EDIT = 3
+End Enum
+Public Enum enStatus As Byte
+    View = 1
+    Add = 2
+    Edit = 3
+End Enum
+''' <summary>PM_ucSetup's StatusChanged codes: the grid is editable from Inserted (2) up, as the other setups' ">= 2".</summary>
+Public Enum EnmStatus As Byte
+    Init = 0
+    Insert = 1
+    Inserted = 2
+End Enum
+Public Enum AppAction As Byte
+    View = 1
+    Add = 2
+    Edit = 3
+End Enum
+''' <summary>JS_ActionBar.iRange: the locked-date range of a document.</summary>
+Public Enum ActionRange As Byte
+    Document = 1
+End Enum
+''' <summary>The iApp that an edit without approval writes (3), and JS_clsTrans.iMsg: 1 shows the entry message, 2 nothing.</summary>
+Public Enum EJS_iApp As Byte
+    Reopen = 3
+End Enum
+Public Enum EJS_iMsg As Byte
+    EntryMsg = 1
+    Grid = 2
+End Enum
+''' <summary>JS_Status's codes under the names that HR_frmEmpJob imports (Imports Welvotro.Libs.JS_Config).</summary>
+Public NotInheritable Class JS_Config
+    Public Const ItemSearch As Byte = 0
+    Public Const ItemRead As Byte = 1
+    Public Const ItemAdd As Byte = 2
+    Public Const ItemEdit As Byte = 3
+End Class
+''' <summary>JS_Common.enuStatus under the name HT_frmShiftList reads (Common.enuStatus).</summary>
+Public NotInheritable Class Common
+    Public Enum enuStatus As Byte
+        None = JS_Common.enuStatus.None
+        View = JS_Common.enuStatus.View
+        AddNew = JS_Common.enuStatus.AddNew
+        Edit = JS_Common.enuStatus.Edit
+    End Enum
+End Class

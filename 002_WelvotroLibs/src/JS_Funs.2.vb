@@ -286,6 +286,16 @@ Public Module JS_Funs
     ''' type returns False and leaves its error untouched. Zero in a calc edit and "ZZZ" in a combo
     ''' or search count as missing.
     ''' </summary>
+    ''' <summary>JS_ErrorValidate in the form cmb.JS_ErrorValidate(msg) that some screens call.</summary>
+    <System.Runtime.CompilerServices.Extension> Public Function JS_ErrorValidate(ByVal ctrl As JS_Combo, Optional ByVal msg As String = "") As Boolean
+        Return JS_ErrorValidate(CObj(ctrl), msg)
+    End Function
+    <System.Runtime.CompilerServices.Extension> Public Function JS_ErrorValidate(ByVal ctrl As JS_TextBox, Optional ByVal msg As String = "") As Boolean
+        Return JS_ErrorValidate(CObj(ctrl), msg)
+    End Function
+    <System.Runtime.CompilerServices.Extension> Public Function JS_ErrorValidate(ByVal ctrl As JS_Search, Optional ByVal msg As String = "") As Boolean
+        Return JS_ErrorValidate(CObj(ctrl), msg)
+    End Function
     Public Function JS_ErrorValidate(ByRef ctrl As Object, Optional ByVal msg As String = "") As Boolean
         Dim sMsg As String
         If TypeOf (ctrl) Is JS_Combo OrElse TypeOf (ctrl) Is JS_Search Then

@@ -139,6 +139,10 @@ Public Class JS_GridBand
 
     Protected Overrides Sub RaisePopupMenuShowing(e As PopupMenuShowingEventArgs)
         MyBase.RaisePopupMenuShowing(e)
+        MenuShowing(e)
+    End Sub
+    ''' <summary>Builds the row menu, as JS_GridView.MenuShowing (the view calls it too; a handler's call is built over).</summary>
+    Public Sub MenuShowing(e As PopupMenuShowingEventArgs)
         If e.Menu Is Nothing OrElse e.MenuType <> GridMenuType.Row Then Return
         e.Menu.Items.Clear()
         RaiseEvent PopupMenuShowingAdd(e)

@@ -471,6 +471,10 @@ Public Class JS_GridLayout
             If DateDiff(DateInterval.Day, valDate, date2) < 0 Then Exit While
         End While
     End Sub
+    ''' <summary>The day columns without an editor code (0: the numeric editor of colType).</summary>
+    Public Sub DateColAdd(ByVal date1 As DateTime, ByVal date2 As DateTime, ByVal isEditable As Boolean, ByVal colType As UnboundColumnType, ByVal formatStr As String, ByVal valMin As Integer, ByVal valMax As Integer, ByVal reCol As Boolean)
+        DateColAdd(date1, date2, isEditable, colType, 0, formatStr, valMin, valMax, reCol)
+    End Sub
     Private Sub DateColAdd(ByVal valDate As DateTime, ByVal isEditable As Boolean, ByVal colType As UnboundColumnType, ByVal colEditor As Byte, ByVal formatStr As String, ByVal valMin As Integer, ByVal valMax As Integer)
         'Tạo kiểu hiển thị
         Dim formatStr1 As String = JS_Funs.JS_FormatStr(formatStr)

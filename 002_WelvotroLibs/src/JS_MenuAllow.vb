@@ -17,6 +17,22 @@ Public Class JS_MenuAllow
     Public Property IsOP As Boolean = False
     Public Property iSPC As Byte = 0
     Public Property iStatus As Byte = 0
+    Public Sub New()
+    End Sub
+    ''' <summary>The login user's rights on menuID in the login branch.</summary>
+    Public Sub New(menuID As String)
+        Me.MenuID = menuID : UserID = JS_Common.JS_LoginID : BranchID = JS_Common.JS_BranchID
+        AllowGet()
+    End Sub
+    Public ReadOnly Property Self As JS_MenuAllow
+        Get
+            Return Me
+        End Get
+    End Property
+    ''' <summary>Shows msg on the main window's status line ("" clears it), as AP_ShowStatusText.</summary>
+    Public Sub SetStatusBar(msg As String)
+        If JS_Common.JS_MainForm IsNot Nothing Then CObj(JS_Common.JS_MainForm).SetMsg = msg
+    End Sub
     Public ReadOnly Property Clone As JS_MenuAllow
         Get
             ' MemberwiseClone copies the ParaFR reference, so it is replaced below with

@@ -23,6 +23,14 @@ Public Class JS_clsTrans
     ''' Show Msg (1: Yes,0: No)
     ''' </summary>
     Public Property iMsg As Byte = 255
+    ''' <summary>iMsg = 1: the entry message is shown after a save.</summary>
+    Public ReadOnly Property IsMsg As Boolean
+        Get
+            Return iMsg = 1
+        End Get
+    End Property
+    ''' <summary>The exchange rate of the document's currency that screens set with the debtor (1 = local).</summary>
+    Public Property FCYRate As Decimal = 1
     ''' <summary>
     ''' Type Data Load (Default combo box)
     ''' </summary>

@@ -5,10 +5,19 @@ Imports Welvotro.Libs
 
 Public Class AP_frmDevDate
     Public Property LtdDate1 As Date
-    Public Property LtdDate2 As Date
+    Public Property LtdDate2 As Date = JS_Common.JS_EndDate
     Public Property DevDate1 As Date
     Public Property DevDate2 As Date
     Public Property Date1Enable As Boolean = True
+    ''' <summary>One date (start = end, start locked), as MM_ucMasterGantt edits it.</summary>
+    Public Property DevDate As Date
+        Get
+            Return DevDate2
+        End Get
+        Set(value As Date)
+            DevDate1 = value : DevDate2 = value : Date1Enable = False
+        End Set
+    End Property
 
     ''' <summary>
     ''' Checks run in order: start &lt;= end, start &gt;= LtdDate1, end &lt;= LtdDate2. Only the

@@ -13,6 +13,47 @@ Public Class AP_frmItemSum2
     Public Property FldUMID2 As String = "UMID2"
     Public Property FldQtyUM1 As String = "QtyUM1"
     Public Property FldQtyUM2 As String = "QtyUM2"
+    ''' <summary>The Fld* column names under the names the MM screens set.</summary>
+    Public WriteOnly Property ItemID As String
+        Set(value As String)
+            FldItemID = value
+        End Set
+    End Property
+    Public WriteOnly Property ItemName As String
+        Set(value As String)
+            FldItemName = value
+        End Set
+    End Property
+    Public WriteOnly Property ColorID As String
+        Set(value As String)
+            FldColorID = value
+        End Set
+    End Property
+    Public WriteOnly Property SizeID As String
+        Set(value As String)
+            FldSizeID = value
+        End Set
+    End Property
+    Public WriteOnly Property UMID1 As String
+        Set(value As String)
+            FldUMID1 = value
+        End Set
+    End Property
+    Public WriteOnly Property UMID2 As String
+        Set(value As String)
+            FldUMID2 = value
+        End Set
+    End Property
+    Public WriteOnly Property QtyUM1 As String
+        Set(value As String)
+            FldQtyUM1 = value
+        End Set
+    End Property
+    Public WriteOnly Property QtyUM2 As String
+        Set(value As String)
+            FldQtyUM2 = value
+        End Set
+    End Property
     Public Property ItemData As DataTable
     Private Property CalcQty As New AP_QtyCalc
 

@@ -18,6 +18,57 @@ Public Class AP_frmItemSum3
     Public Property FldQtyUM1 As String = "QtyUM1"
     Public Property FldQtyUM2 As String = "QtyUM2"
     Public Property FldQtyUM3 As String = "QtyUM3"
+    ''' <summary>The Fld* column names under the names the MM screens set.</summary>
+    Public WriteOnly Property ItemID As String
+        Set(value As String)
+            FldItemID = value
+        End Set
+    End Property
+    Public WriteOnly Property ItemName As String
+        Set(value As String)
+            FldItemName = value
+        End Set
+    End Property
+    Public WriteOnly Property ColorID As String
+        Set(value As String)
+            FldColorID = value
+        End Set
+    End Property
+    Public WriteOnly Property SizeID As String
+        Set(value As String)
+            FldSizeID = value
+        End Set
+    End Property
+    Public WriteOnly Property UMID1 As String
+        Set(value As String)
+            FldUMID1 = value
+        End Set
+    End Property
+    Public WriteOnly Property UMID2 As String
+        Set(value As String)
+            FldUMID2 = value
+        End Set
+    End Property
+    Public WriteOnly Property UMID3 As String
+        Set(value As String)
+            FldUMID3 = value
+        End Set
+    End Property
+    Public WriteOnly Property QtyUM1 As String
+        Set(value As String)
+            FldQtyUM1 = value
+        End Set
+    End Property
+    Public WriteOnly Property QtyUM2 As String
+        Set(value As String)
+            FldQtyUM2 = value
+        End Set
+    End Property
+    Public WriteOnly Property QtyUM3 As String
+        Set(value As String)
+            FldQtyUM3 = value
+        End Set
+    End Property
 
     ''' <summary>
     ''' Detail lines are edited in place, and the caller reads them after OK.

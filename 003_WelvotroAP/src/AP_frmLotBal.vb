@@ -45,6 +45,20 @@ Public Class AP_frmLotBal : Inherits Welvotro.Libs.JS_Form
             _UMID2 = value
         End Set
     End Property
+    ''' <summary>ItemName1 under the name the MM screens set.</summary>
+    Public Property ItemName() As String
+        Get
+            Return ItemName1
+        End Get
+        Set(ByVal value As String)
+            ItemName1 = value
+        End Set
+    End Property
+    ''' <summary>The MM screens' line: only its lots are listed (a column the lot list lacks, or an empty value, filters nothing).</summary>
+    Public Property IvmAcctID As String = ""
+    Public Property StoreID As String = ""
+    Public Property ColorID As String = ""
+    Public Property SizeID As String = ""
 
     Private Sub IniGrid()
         Dim Layout As New Welvotro.Libs.JS_GridLayout
@@ -63,6 +77,11 @@ Public Class AP_frmLotBal : Inherits Welvotro.Libs.JS_Form
     Private Sub DataFind()
         With List
             .DataLoad()
+            Dim lFilter As New List(Of String)
+            For Each f As String() In {New String() {"IvmAcctID", IvmAcctID}, New String() {"StoreID", StoreID}, New String() {"ColorID", ColorID}, New String() {"SizeID", SizeID}}
+                If If(f(1), "") <> "" AndAlso .ListData.Columns.Contains(f(0)) Then lFilter.Add(f(0) & "='" & f(1).Replace("'", "''") & "'")
+            Next
+            .BindList.Filter = String.Join(" AND ", lFilter)
         End With
         dgcList.DataSource = List.BindList
         JS_ActionBar1.DataSource = List.BindList

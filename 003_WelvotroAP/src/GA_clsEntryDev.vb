@@ -21,6 +21,7 @@ Public Class GA_clsEntryDev
     Public Property DevTruck As String
     Public Property DevAddr As String
     Public Property DevTel As String
+    Public Property DevMobile As String = ""
     Public Property DevWeigh As String
     Public Property DevRemark As String
 
@@ -136,6 +137,11 @@ Public Class GA_clsEntryDev
             Return .ExecNonTrans()
         End With
 
+    End Function
+
+    ''' <summary>DevSave under the name the FA, GA and MM screens call.</summary>
+    Public Function DataSave() As Boolean
+        Return DevSave()
     End Function
 
     ''' <summary>

@@ -15,6 +15,7 @@ Public Class IM_clsSetup
     Public Property IsStoredSO As Boolean = False
     Public Property IsBranchAvg As Boolean = False
     Public Property IsDenyIBV As Boolean = False
+    Public Property IsLockIR As Boolean = False
     Public Sub DataGet()
         With JS_SVR
             .SqlCmdType = CommandType.Text
@@ -33,6 +34,7 @@ Public Class IM_clsSetup
                 IsStoredSO = dt.Rows(0).Item("IsStoredSO")
                 IsBranchAvg = dt.Rows(0).Item("IsBranchAvg")
                 IsDenyIBV = dt.Rows(0).Item("IsDenyIBV")
+                IsLockIR = dt.Rows(0).Item("IsLockIR")
             End If
         End With
     End Sub
@@ -51,6 +53,7 @@ Public Class IM_clsSetup
             .SqlParaAdd("@IsStoredSO", IsStoredSO)
             .SqlParaAdd("@IsBranchAvg", IsBranchAvg)
             .SqlParaAdd("@IsDenyIBV", IsDenyIBV)
+            .SqlParaAdd("@IsLockIR", IsLockIR)
             .SqlParaAdd("@CreatorID", JS_LoginID)
             Return .ExecNonTrans
         End With

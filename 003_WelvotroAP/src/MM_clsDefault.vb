@@ -13,6 +13,12 @@ Public Class MM_clsDefault
     Public Property IEModeID1 As String
     Public Property IEModeID2 As String
     Public Property iDebtM As Byte
+    ''' <summary>The user may let an order owe its material (iDebtM above 0, as OM reads DefaultOM.iDebtM).</summary>
+    Public ReadOnly Property IsDebtM As Boolean
+        Get
+            Return iDebtM > 0
+        End Get
+    End Property
     Public Property ListData As DataTable
     Public Property ListBind As BindingSource
 

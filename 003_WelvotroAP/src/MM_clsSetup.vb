@@ -10,6 +10,10 @@ Public Class MM_clsSetup
     Public Property IsLossME As Boolean
     Public Property IsLossMF As Boolean
     Public Property IsScrapMF As Boolean
+    ''' <summary>Overrun allowed on MO/MR lines, in percent; negative turns the check off.</summary>
+    Public Property OverMO As Decimal
+    Public Property OverMR As Decimal
+    Public Property IsDirectSO As Boolean
 
     Public Sub New()
         IsNormVer = True
@@ -35,12 +39,15 @@ Public Class MM_clsSetup
                 IsLossME = DT.Rows(0)("IsLossME")
                 IsLossMF = DT.Rows(0)("IsLossMF")
                 IsScrapMF = DT.Rows(0)("IsScrapMF")
+                OverMO = DT.Rows(0)("OverMO")
+                OverMR = DT.Rows(0)("OverMR")
+                IsDirectSO = DT.Rows(0)("IsDirectSO")
             End If
         End With
     End Sub
 
     ''' <summary>
-    ''' All five flags are sent on every call, so unloaded properties are saved with their
+    ''' All flags are sent on every call, so unloaded properties are saved with their
     ''' constructor values.
     ''' </summary>
     Public Function ListSave() As Boolean
@@ -53,6 +60,9 @@ Public Class MM_clsSetup
             .SqlParaAdd("@IsLossME", IsLossME)
             .SqlParaAdd("@IsLossMF", IsLossMF)
             .SqlParaAdd("@IsScrapMF", IsScrapMF)
+            .SqlParaAdd("@OverMO", OverMO)
+            .SqlParaAdd("@OverMR", OverMR)
+            .SqlParaAdd("@IsDirectSO", IsDirectSO)
             .SqlParaAdd("@CreatorID", JS_Common.JS_LoginID)
 
             ListSave = .ExecNonTrans()

@@ -6,6 +6,9 @@ Public Class OM_clsSetup
     Public Property IsScrapOF As Boolean
     Public Property iEarlyOVF As Byte
     Public Property IsMonOVF As Boolean
+    ''' <summary>Overrun allowed on OO/OR lines, in percent; negative turns the check off.</summary>
+    Public Property OverOO As Decimal
+    Public Property OverOR As Decimal
 
     Public Sub New()
         ItemID = ""
@@ -36,6 +39,8 @@ Public Class OM_clsSetup
                 IsScrapOF = dtb.Rows(0)("IsScrapOF")
                 iEarlyOVF = dtb.Rows(0)("iEarlyOVF")
                 IsMonOVF = dtb.Rows(0)("IsMonOVF")
+                OverOO = dtb.Rows(0)("OverOO")
+                OverOR = dtb.Rows(0)("OverOR")
             End If
         End With
     End Sub
@@ -53,6 +58,8 @@ Public Class OM_clsSetup
             .SqlParaAdd("@IsScrapOF", IsScrapOF)
             .SqlParaAdd("@iEarlyOVF", iEarlyOVF)
             .SqlParaAdd("@IsMonOVF", IsMonOVF)
+            .SqlParaAdd("@OverOO", OverOO)
+            .SqlParaAdd("@OverOR", OverOR)
 
             ' The creator is taken from the current login, not from a property.
             .SqlParaAdd("@CreatorID", Libs.JS_Common.JS_LoginID)

@@ -9,10 +9,6 @@ Imports DevExpress.XtraEditors
 Partial Public Class OM_frmInvoice
     Inherits JS_Form
 
-    Private Property List As OM_clsInvoice
-    Private Property Dev As GA_clsEntryDev
-    Private Property Calc As OM_Calc
-
     Private Sub Object_DataLoad()
 
         Dim cmbObjectList As New CL_slkObjectList
@@ -139,7 +135,7 @@ Partial Public Class OM_frmInvoice
         With cmbDebtAcctList
             .Combo = Me.cmbDebtAcctID
             .DataSet(JS_Data.JS_Linq2Table(From row In JS_Common.JS_dtAcct
-                                           Where {2, 3}.Contains(Of Integer)(row.Field(Of Byte)("iAccount"))
+                                           Where {2, 3}.Contains(row.Field(Of Byte)("iAccount"))
                                            Select row, JS_Common.JS_dtAcct))
         End With
 

@@ -6,10 +6,6 @@ Partial Public Class OM_frmInvoice
 
     Public Delegate Sub CallBack()
 
-    Private Property List As OM_clsInvoice
-    Private Property Dev As AP.GA_clsEntryDev
-    Private Property Calc As OM_Calc
-
     '-----------------------------------------------------------------------------------------------------------------------------
     '-- Xử lý Control
     Private Sub btnPrice_Click(sender As Object, e As EventArgs) Handles btnPrice.Click

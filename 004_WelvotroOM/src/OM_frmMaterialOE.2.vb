@@ -8,11 +8,9 @@ Imports Welvotro.CL, Welvotro.AP, Welvotro.Libs, Welvotro.MM
 Partial Public Class OM_frmMaterialOE
     Inherits Libs.JS_Form
 
-    Private Property List As MM_clsMaterial
-    Private Property Dev As GA_clsEntryDev
-    Private Property IV As IM_clsItemInstant
-    Private Property Frw As AP_clsFramework
-    Private Property CalcIM As IM_Calc
+    Private Property Dev As New GA_clsEntryDev
+    Private Property IV As New IM_clsItemInstant
+    Private Property Frw As New AP_clsFramework
 
     ''' <summary>
     ''' Vendors only: rows of the shared object table whose IsVendor flag is true.

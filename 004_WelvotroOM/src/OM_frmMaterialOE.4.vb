@@ -188,7 +188,7 @@ Partial Public Class OM_frmMaterialOE
 
     Private Sub JS_ActionBar1_ClickPrint(ByVal Sender As System.Object, ByVal e As System.EventArgs) Handles JS_ActionBar1.ClickPrint
         List.SessionID = AP.Func.ListPrt(MenuAllow.MenuID, dgvList, txtMRowID.Text, "MRowID")
-        List.ListPrint(MenuAllow.Clone)
+        List.ListPrint()
     End Sub
 
     Private Sub JS_ActionBar1_ClickSaveBef(sender As Object, e As EventArgs) Handles JS_ActionBar1.ClickSaveBef
@@ -206,7 +206,7 @@ Partial Public Class OM_frmMaterialOE
             .SessionID = JS_NewID()
             If .ItemSave Then
                 DetailLoad(True)
-                If .ItemErrors(dgvItem) Then Exit Sub
+                If .ItemErrors() Then Exit Sub
                 If .IsOverME Then Exit Sub
 
                 With IV
@@ -379,14 +379,14 @@ Partial Public Class OM_frmMaterialOE
             txtMOID.Text = dr0("MOID")
             txtISID.Text = dr0("RSID")
         End If
-        List.Info_Get(txtISID.Text, txtMOID.Text)
+        List.InfoIS_Get(txtISID.Text, txtMOID.Text)
         For Each r As DataRow In List.ItemData.Rows
             With r
                 ' LocalID2 is cleared on every line after a scan load.
                 .Item("LocalID2") = ""
             End With
         Next
-        ' The grid is rebound because Info_Get refreshes the item data.
+        ' The grid is rebound because InfoIS_Get refreshes the item data.
         dgcItem.DataSource = List.ItemBind
         tabDetail.SelectedTabPage = pageDetail
 L0:
@@ -547,7 +547,7 @@ L0:
             txtMOID.Text = dr0("MOID")
             txtISID.Text = dr0("RSID")
         End If
-        List.Info_Get(txtISID.Text, txtMOID.Text)
+        List.InfoIS_Get(txtISID.Text, txtMOID.Text)
         For Each r As DataRow In List.ItemData.Rows
             With r
                 ' Unlike SB_Load, lines loaded here are recalculated from QtyUM1.

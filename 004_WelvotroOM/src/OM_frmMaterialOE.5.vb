@@ -6,8 +6,8 @@ Imports Welvotro.Libs
 Partial Public Class OM_frmMaterialOE
     Inherits JS_Form
 
-    Private WithEvents List As MM_clsMaterial
-    Private WithEvents CalcIM As IM_Calc
+    Private WithEvents List As New MM_clsMaterial
+    Private WithEvents CalcIM As New IM_Calc
 
     Private Sub MO_Load()
         ' Any error jumps to EndProc, so the wait form always closes, but the binding and tab
@@ -17,14 +17,14 @@ Partial Public Class OM_frmMaterialOE
 
         Dim rowDR As DataRow
         rowDR = List.ItemMO_Get
-        ' With no row returned, the text boxes keep their earlier values and Info_Get loads with
+        ' With no row returned, the text boxes keep their earlier values and InfoIS_Get loads with
         ' those.
         If rowDR Is Nothing = False Then
             txtMOID.Text = rowDR.Item("MOID")
             txtISID.Text = rowDR.Item("RSID")
         End If
 
-        List.Info_Get(txtISID.Text, txtMOID.Text)
+        List.InfoIS_Get(txtISID.Text, txtMOID.Text)
 
         For Each rowDR In List.ItemData.Rows
             With rowDR
@@ -51,7 +51,7 @@ EndProc:
             txtISID.Text = rowDR.Item("RSID")
         End If
 
-        List.Info_Get(txtISID.Text, txtMOID.Text)
+        List.InfoIS_Get(txtISID.Text, txtMOID.Text)
 
         For Each rowDR In List.ItemData.Rows
             With rowDR

@@ -538,7 +538,7 @@ L0:
         MenuAllow.ParaFR.Date1 = cldDocumentDate.DateTime
 
         ' Input the RowID
-        Dim R = Func.AP_Weigh(MenuAllow)
+        Dim R = AP.Func.AP_Weigh(MenuAllow)
         ' Nothing means no weighing result was returned, so the document is left unchanged.
         If R Is Nothing Then Exit Sub
 

@@ -120,7 +120,7 @@ Partial Public Class OM_frmMaterialOI
     Private Sub JS_ActionBar1_ClickPrint(Sender As Object, e As EventArgs) Handles JS_ActionBar1.ClickPrint
         '--------------------------------------------------------------------------------------------------
         List.SessionID = AP.Func.ListPrt(MenuAllow.MenuID, dgvList, CStr(txtMRowID.Text), "MRowID")
-        List.ListPrint(MenuAllow.Clone)
+        List.ListPrint()
     End Sub
 
     Private Sub JS_ActionBar1_ClickSaveBef(sender As Object, e As EventArgs) Handles JS_ActionBar1.ClickSaveBef
@@ -139,7 +139,7 @@ Partial Public Class OM_frmMaterialOI
             ' The detail is reloaded after ItemSave and before ItemErrors, so the error check
             ' marks rows in the grid as they were just saved.
             Call DetailLoad(True)                               'Load ItemM
-            If .ItemErrors(dgvItem) Then Return
+            If .ItemErrors() Then Return
             If .IsOverMI Then Return
         End With
 
@@ -326,12 +326,12 @@ Partial Public Class OM_frmMaterialOI
         JS_Funs.JS_WaitFormShow()
         Dim drwISS As DataRow = List.ItemISS_Get()
         ' With no row returned, the order and receipt numbers already in the boxes are kept and
-        ' passed to Info_Get.
+        ' passed to InfoIS_Get.
         If drwISS IsNot Nothing Then
             txtMOID.Text = drwISS("MOID")
             txtIRID.Text = drwISS("RSID")
         End If
-        List.Info_Get(CStr(txtIRID.Text), CStr(txtMOID.Text))
+        List.InfoIS_Get(CStr(txtIRID.Text), CStr(txtMOID.Text))
         For Each drwItem As DataRow In List.ItemData.Rows
             With drwItem
                 ' LocalID1 is cleared on every line after a scan load.
@@ -503,12 +503,12 @@ ErrLine:
             txtMOID.Text = drwISS("MOID")
             txtIRID.Text = drwISS("RSID")
         End If                                                      'End drwISS <> nothing
-        ' Info_Get uses the box values, which may have just been filled from the returned row.
-        List.Info_Get(CStr(txtIRID.Text), CStr(txtMOID.Text))
+        ' InfoIS_Get uses the box values, which may have just been filled from the returned row.
+        List.InfoIS_Get(CStr(txtIRID.Text), CStr(txtMOID.Text))
         For Each drwItem As DataRow In List.ItemData.Rows
             With drwItem
                 ' Quantities are recalculated on every line after loading from the order.
-                List.CalcIM.CalcQty(drwItem)
+                CalcIM.CalcQty(drwItem, "QtyUM1")
             End With
         Next
         dgcItem.DataSource = List.ItemBind
@@ -525,10 +525,10 @@ ErrLine:
             txtMOID.Text = drwISS("MOID")
             txtIRID.Text = drwISS("RSID")
         End If                                                      'End drwISS <> nothing
-        List.Info_Get(CStr(txtIRID.Text), CStr(txtMOID.Text))
+        List.InfoIS_Get(CStr(txtIRID.Text), CStr(txtMOID.Text))
         For Each drwItem As DataRow In List.ItemData.Rows
             With drwItem
-                List.CalcIM.CalcQty(drwItem)
+                CalcIM.CalcQty(drwItem, "QtyUM1")
             End With
         Next
         dgcItem.DataSource = List.ItemBind
@@ -544,7 +544,7 @@ ErrLine:
         List.ItemCLR_Get()
         For Each drwItem As DataRow In List.ItemData.Rows
             With drwItem
-                List.CalcIM.CalcQty(drwItem)
+                CalcIM.CalcQty(drwItem, "QtyUM1")
             End With
         Next
         dgcItem.DataSource = List.ItemBind

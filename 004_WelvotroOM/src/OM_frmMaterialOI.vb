@@ -8,12 +8,6 @@ Imports Welvotro.MM
 Partial Public Class OM_frmMaterialOI
     Inherits JS_Form
 
-    Private Property List As MM_clsMaterial
-    Private Property Dev As GA_clsEntryDev
-    Private Property IV As IM_clsItemInstant
-    Private Property Frw As AP_clsFramework
-    Private Property CalcIM As IM_Calc
-
 #Region " Private Sub Data Methods "
     ''' <summary>
     ''' Fills the object search with vendor rows only (IsVendor true), so non-vendor objects can

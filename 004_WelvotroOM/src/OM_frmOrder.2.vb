@@ -1,6 +1,14 @@
 Partial Public Class OM_frmOrder
     Inherits Welvotro.Libs.JS_Form
 
+    ''' <summary>
+    ''' Unlike the form's Friend controls, these fields are Private, so other types in the assembly
+    ''' cannot reach them. Because they are declared WithEvents, assigning a new object to one of
+    ''' them moves its Handles-clause handlers from the old instance to the new one, and setting it
+    ''' to Nothing detaches them. Swapping an instance therefore needs no AddHandler or
+    ''' RemoveHandler call, and assigning the same field twice never leaves a handler attached to a
+    ''' discarded object.
+    ''' </summary>
     Private WithEvents List As New MM.MM_clsOrder
     Private WithEvents Frw As New AP.AP_clsFramework
     Private WithEvents CalcF As New OM_Calc(True)

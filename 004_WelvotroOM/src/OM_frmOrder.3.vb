@@ -5,12 +5,6 @@ Imports Welvotro.MM
 Partial Public Class OM_frmOrder
     Inherits Libs.JS_Form
 
-    Private Property List As MM_clsOrder
-    Private Property Frw As AP_clsFramework
-    Private Property CalcF As OM_Calc
-    Private Property CalcMS As AP_QtyCalc
-    Private Property iColor As AP_iColor
-
 #Region "DataLoad"
     ''' <summary>
     ''' Fills the vendor lookup from the shared object table, keeping only rows whose IsVendor flag

@@ -326,7 +326,7 @@ Partial Public Class OM_frmOrder
     Private Sub JS_ActionBar1_ClickPrint(ByVal Sender As System.Object, ByVal e As System.EventArgs) Handles JS_ActionBar1.ClickPrint
         ' Print
         List.SessionID = ListPrt(MenuAllow.MenuID, dgvList, txtMRowID.Text, "MRowID")
-        List.ListPrint(MenuAllow.Clone)
+        List.ListPrint()
     End Sub
 
 
@@ -346,7 +346,7 @@ Partial Public Class OM_frmOrder
             If .ItemMSave() = False Then Exit Sub
 
             DetailLoad(True)
-            If .ItemFErrors() Then Exit Sub
+            If .ItemErrorsF() Then Exit Sub
             If .ItemErrorsM() Then Exit Sub
             If .ItemFLimit() Then Exit Sub
             If .ListSave() Then

@@ -77,7 +77,7 @@ EndFx:
             JS_WaitFormShow()
             List.ItemFExcel()
             For Each R As DataRow In List.ItemFData.Rows
-                CalcF.CalcQty(R)
+                CalcF.CalcQty(R, "QtyUM1")
             Next
 
             dgcItemF.DataSource = List.ItemFBind
@@ -284,7 +284,7 @@ EndFx:
     Private Sub MR_Load()
         JS_WaitFormShow()
         With List
-            .ItemMR_Get()
+            .ItemMR_Get("OR")
             .InfoMR_Get(txtMRID.Text)
         End With
 

@@ -33,18 +33,4 @@ Partial Public Class OM_frmOrder
     Friend WithEvents btnReCalcM As Libs.JS_Button
     Friend WithEvents cmbStoreID As Libs.JS_Combo
     Friend WithEvents JS_Label17 As Libs.JS_Label
-
-    ''' <summary>
-    ''' Unlike the Friend controls above, these fields are Private, so other types in the assembly
-    ''' cannot reach them. Because they are declared WithEvents, assigning a new object to one of
-    ''' them moves its Handles-clause handlers from the old instance to the new one, and setting it
-    ''' to Nothing detaches them. Swapping an instance therefore needs no AddHandler or
-    ''' RemoveHandler call, and assigning the same field twice never leaves a handler attached to a
-    ''' discarded object.
-    ''' </summary>
-    Private WithEvents _List          As MM.MM_clsOrder
-    Private WithEvents _Frw           As AP.AP_clsFramework
-    Private WithEvents _CalcF         As OM_Calc
-    Private WithEvents _CalcMS        As AP.AP_QtyCalc
-    Private WithEvents _iColor        As AP.AP_iColor
 End Class

@@ -9,10 +9,6 @@ Imports Welvotro.AP
 Partial Public Class OM_frmProduct
     Inherits Libs.JS_Form
 
-    Private List As MM.MM_clsProduct
-    Private Dev As GA_clsEntryDev
-    Private CalcF As OM_Calc
-
     Private Sub MO_Load()
         On Error GoTo Err_Handler
         Libs.JS_Funs.JS_WaitFormShow()

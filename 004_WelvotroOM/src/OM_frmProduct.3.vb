@@ -17,15 +17,6 @@ Imports System.ComponentModel
 Partial Public Class OM_frmProduct
     Inherits Libs.JS_Form
 
-    Private Property List As MM_clsProduct
-    Private Property Dev As GA_clsEntryDev
-    Private Property Frw As AP_clsFramework
-
-    Private Property CalcF As OM_Calc
-    Private Property CalcMS As AP_QtyCalc
-
-    Private Property IsFromSS As Boolean
-
     ''' <summary>
     ''' Loads only vendor rows into the object search. It also runs again after each refresh of that
     ''' search, through the handler added below.

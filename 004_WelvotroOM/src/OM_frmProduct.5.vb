@@ -9,8 +9,6 @@ Imports Welvotro.Libs
 Partial Public Class OM_frmProduct
     Inherits Libs.JS_Form
 
-    Private Property List As MM.MM_clsProduct
-
     Private Sub LockControl()
         ' Both buttons start disabled, so VIEW and any state not listed leave them off.
         btnAutoID.Enabled = False

@@ -235,7 +235,7 @@ Line1:
     Private Sub btnWeigh_Click(sender As Object, e As EventArgs) Handles btnWeigh.Click
         MenuAllow.ParaFR.MRowID = txtMRowID.Text
         MenuAllow.ParaFR.Date1 = cldDocumentDate.DateTime
-        Dim eMsg As String = Func.AP_Weigh(MenuAllow)
+        Dim eMsg As String = AP.Func.AP_Weigh(MenuAllow)
         ' The list is refreshed only when AP_Weigh returns a message; Nothing means no refresh.
         If eMsg IsNot Nothing Then List.ListEdit()
     End Sub
@@ -288,7 +288,7 @@ Line1:
                     .MRowID = txtMRowID.Text
                     .EntryID = txtDocumentID.Text
                 End With
-                Func.AP_ShowTaskPanel(ts)
+                AP.Func.AP_ShowTaskPanel(ts)
             Case "USD"
                 Dim frm As New AP_frmDefaultStore
                 With frm
@@ -315,12 +315,12 @@ Line1:
                     ' covering the checked rows. Otherwise SessionID is empty and only MRowID
                     ' applies.
                     If tabList.SelectedTabPage.Name.Equals(pageList.Name) AndAlso dgvList.CheckSelection.SelectedCount > 1 Then
-                        .SessionID = Func.ListPrt(MenuAllow.MenuID, dgvList, .SessionID, "MRowID")
+                        .SessionID = AP.Func.ListPrt(MenuAllow.MenuID, dgvList, .SessionID, "MRowID")
                     Else
                         .SessionID = ""
                     End If
                 End With
-                Func.AP_ShowEntryPanel(mnu, tabList)
+                AP.Func.AP_ShowEntryPanel(mnu, tabList)
         End Select
     End Sub
     Private Sub JS_ActionBar1_ClickAdd(Sender As Object, e As EventArgs) Handles JS_ActionBar1.ClickAdd
@@ -387,8 +387,8 @@ Line1:
         If Not List.Trans.IsApp Then dr.Item("iApp") = 3
     End Sub
     Private Sub JS_ActionBar1_ClickPrint(Sender As Object, e As EventArgs) Handles JS_ActionBar1.ClickPrint
-        List.SessionID = Func.ListPrt(MenuAllow.MenuID, dgvList, txtMRowID.Text, "MRowID")
-        List.ListPrint(MenuAllow.Clone)
+        List.SessionID = AP.Func.ListPrt(MenuAllow.MenuID, dgvList, txtMRowID.Text, "MRowID")
+        List.ListPrint()
     End Sub
     Private Sub JS_ActionBar1_ClickSaveBef(Sender As Object, e As EventArgs) Handles JS_ActionBar1.ClickSaveBef
         SetActionBar()
@@ -455,7 +455,7 @@ Line1:
                             .BranchID = JS_BranchID
                             .MRowID = txtMRowID.Text
                         End With
-                        Func.AP_ShowEntryMsg(para, tabList)
+                        AP.Func.AP_ShowEntryMsg(para, tabList)
                     Case 2
 
                 End Select

@@ -516,7 +516,7 @@ ErrLoad:
             If Not .ItemFSave Then GoTo ErrLoad
             ' The finished lines are saved first, and then the material lines are cleared using
             ' the default expense account.
-            .ItemMClear(AP_Shared.DefaultOM.ExpAcctID)
+            .ItemMClear(AP_Shared.DefaultOM.StoreID, AP_Shared.DefaultOM.ExpAcctID)
         End With
 
         dgcItemM.DataSource = List.ItemMBind

@@ -1,4 +1,3 @@
-<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class OM_frmProduct
     Inherits Libs.JS_Form
 
@@ -71,20 +70,5 @@ Partial Public Class OM_frmProduct
     Friend WithEvents btnWeigh As Libs.JS_Button
     Friend WithEvents txtDevWeigh As Libs.JS_TextBox
     Friend WithEvents LabelControl17 As Libs.JS_Label
-
-    ''' <summary>
-    ''' These properties are not WithEvents, so no Handles clause can subscribe to their events.
-    ''' Each one stays Nothing until it is assigned, and any member access before then throws
-    ''' NullReferenceException.
-    ''' </summary>
-    Private Property List As MM.MM_clsProduct
-    Private Property Dev As AP.GA_clsEntryDev
-    Private Property Frw As AP.AP_clsFramework
-    Private Property CalcF As OM_Calc
-    Private Property CalcMS As AP.AP_QtyCalc
-    ''' <summary>
-    ''' Defaults to False until it is set explicitly.
-    ''' </summary>
-    Private Property IsFromSS As Boolean
 
 End Class

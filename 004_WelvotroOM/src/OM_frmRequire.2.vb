@@ -3,12 +3,6 @@ Imports Welvotro.Libs
 Partial Public Class OM_frmRequire
     Inherits Libs.JS_Form
 
-    Private Property List As MM.MM_clsRequire
-    Private Property Frw As AP.AP_clsFramework
-    Private Property QtyCalc As AP.AP_QtyCalc
-    Private Property UnitCalc As MM.IM_Calc
-    Private Property iColor As AP.AP_iColor
-
     Private Sub Object_DataLoad()
         Dim dList As New CL.CL_slkObjectList
 

@@ -192,7 +192,7 @@ Partial Public Class OM_frmRequire
     End Sub
     Private Sub JS_ActionBar1_ClickPrint(ByVal Sender As Object, e As EventArgs) Handles JS_ActionBar1.ClickPrint
         List.SessionID = ListPrt(MenuAllow.MenuID, dgvList, txtMRowID.Text, "MRowID")
-        List.ListPrint(MenuAllow.Clone)
+        List.ListPrint()
     End Sub
     Private Sub JS_ActionBar1_ClickSaveBef(sender As Object, e As EventArgs) Handles JS_ActionBar1.ClickSaveBef
         SetActionBar()

@@ -21,7 +21,7 @@ Partial Public Class OM_frmReturn
     Private Property Dev As New GA_clsEntryDev
     Private Property IV As New IM_clsItemInstant
     Private Property Frw As New AP_clsFramework
-    Private Property CalcF As New OM_Calc(isReturn:=True)
+    Private Property CalcF As New OM_Calc(True)
     Private Property CalcMS As New AP_QtyCalc With {.QtyUM3 = "QtyUM3"}
 
 #End Region '=================================== PROPERTY ===================================

@@ -7,13 +7,6 @@ Imports Welvotro.FR
 Partial Public Class OM_frmReturn
     Inherits Welvotro.Libs.JS_Form
 
-    Private Property List As MM_clsProduct
-    Private Property Dev As GA_clsEntryDev
-    Private Property IV As IM_clsItemInstant
-    Private Property Frw As AP_clsFramework
-    Private Property CalcF As OM_Calc
-    Private Property CalcMS As AP_QtyCalc
-
 #Region "Biến số"
 #Region "Khai báo các hàm"
     ''' <summary>

@@ -6,9 +6,6 @@ Imports Welvotro.MM
 Partial Public Class OM_frmReturn
     Inherits JS_Form
 
-    Private Property List As MM_clsProduct
-    Private Property CalcF As OM_Calc
-    Private Property CalcMS As AP_QtyCalc
 #Region "Event Item F"
     Private Sub dgvItemF_CellValueChanged(sender As Object, e As DevExpress.XtraGrid.Views.Base.CellValueChangedEventArgs) Handles dgvItemF.CellValueChanged
         ' Recalculation runs only when iStatus is above 1; at 0 or 1, cell changes are left

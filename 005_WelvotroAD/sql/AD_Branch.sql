@@ -24,6 +24,7 @@ CREATE TABLE AD_tblBranchList (
     IsHRM       BOOLEAN      NOT NULL DEFAULT 1,
     IsLocked    BOOLEAN      NOT NULL DEFAULT 0,
     Logo        LONGBLOB     NULL,
+    LogoWidth   DECIMAL(18,2) NOT NULL DEFAULT 0,
     CreatorID   VARCHAR(20)  NOT NULL DEFAULT '',
     CreatedDate DATETIME     NOT NULL DEFAULT CURRENT_TIMESTAMP
 );
@@ -42,7 +43,7 @@ CREATE PROCEDURE AD_spBranchList_Find(IN `Where` TEXT)
 BEGIN
     SET @AD_sql = CONCAT('SELECT BranchID, BranchName1, BranchName1 AS BranchName, BranchName2, BranchAddr1, BranchAddr2, Tel, Fax, ',
                          'Email, Web, TaxCode, InsurCode, Director, Title, Chief, Cashier, CodeID, PrintLine1, PrintLine2, PrintLine3, ',
-                         'IsERP, IsHRM, IsLocked, Logo, CreatorID, CreatedDate FROM AD_tblBranchList ', IFNULL(`Where`, ''), ' ORDER BY BranchID');
+                         'IsERP, IsHRM, IsLocked, Logo, LogoWidth, CreatorID, CreatedDate FROM AD_tblBranchList ', IFNULL(`Where`, ''), ' ORDER BY BranchID');
     PREPARE AD_stmt FROM @AD_sql;
     EXECUTE AD_stmt;
     DEALLOCATE PREPARE AD_stmt;

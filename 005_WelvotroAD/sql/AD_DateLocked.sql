@@ -1,4 +1,4 @@
--- Transactions and the per-user date locks (AD_cmbTransList, AD_clsDateLocked, AD_frmDateLockedCopy, JS_DateLocked).
+-- Transactions, their setup (JS_clsTrans, AD_frmTransSetup), the per-user date locks (AD_cmbTransList, AD_clsDateLocked, AD_frmDateLockedCopy, JS_DateLocked) and the period lock (JS_PeriodLocked).
 
 CREATE TABLE AD_tblTransList (
     TransID    VARCHAR(10)  NOT NULL PRIMARY KEY,
@@ -6,6 +6,18 @@ CREATE TABLE AD_tblTransList (
     TransName2 VARCHAR(200) NOT NULL DEFAULT '',
     ModuleID   VARCHAR(10)  NOT NULL DEFAULT '',
     iRow       INT          NOT NULL DEFAULT 0
+);
+
+CREATE TABLE AD_tblTransSetup (
+    TransID  VARCHAR(10) NOT NULL PRIMARY KEY,
+    CodeID   VARCHAR(10) NOT NULL DEFAULT '',
+    iData    TINYINT UNSIGNED NOT NULL DEFAULT 1,
+    IsAuto   BOOLEAN     NOT NULL DEFAULT 1,
+    IsApp    BOOLEAN     NOT NULL DEFAULT 1,
+    iMsg     TINYINT UNSIGNED NOT NULL DEFAULT 1,
+    iLoad    TINYINT UNSIGNED NOT NULL DEFAULT 0,
+    iInherit TINYINT UNSIGNED NOT NULL DEFAULT 0,
+    AutoText VARCHAR(50) NOT NULL DEFAULT ''
 );
 
 -- iLocked 0: open; 1: open from iDate1 days before today to iDate2 days after it; 2: closed.
@@ -69,6 +81,52 @@ BEGIN
            IF(d.iLocked = 2, CURDATE(), CURDATE() + INTERVAL d.iDate2 DAY) AS Date2
       FROM AD_tblDateLocked d
      WHERE d.UserID = UserID AND d.TransID = TransID;
+END //
+
+-- Whether period PeriodID lies outside the open window of module group iRange (AD_tblSetup: 1 PeriodID1..2, 2 PeriodID3..4, 3 PeriodID5..6).
+CREATE PROCEDURE AD_spDateLocked_Get2(IN PeriodID VARCHAR(10), IN iRange TINYINT)
+BEGIN
+    SELECT w.PeriodID1, w.PeriodID2,
+           ((w.PeriodID1 <> '' AND PeriodID < w.PeriodID1) OR (w.PeriodID2 <> '' AND PeriodID > w.PeriodID2)) AS IsLocked
+      FROM (SELECT CASE iRange WHEN 2 THEN s.PeriodID3 WHEN 3 THEN s.PeriodID5 ELSE s.PeriodID1 END AS PeriodID1,
+                   CASE iRange WHEN 2 THEN s.PeriodID4 WHEN 3 THEN s.PeriodID6 ELSE s.PeriodID2 END AS PeriodID2
+              FROM AD_tblSetup s LIMIT 1) w;
+END //
+
+-- Every transaction with its setup (the defaults where none is saved).
+CREATE PROCEDURE AD_spTransSetup_Load(IN LangID VARCHAR(5))
+BEGIN
+    SELECT t.TransID, IF(LangID = 'EG' AND t.TransName2 <> '', t.TransName2, t.TransName1) AS TransName, t.ModuleID,
+           IFNULL(s.CodeID, '') AS CodeID, IFNULL(s.iData, 1) AS iData, IFNULL(s.IsAuto, TRUE) AS IsAuto, IFNULL(s.IsApp, TRUE) AS IsApp,
+           IFNULL(s.iMsg, 1) AS iMsg, IFNULL(s.iLoad, 0) AS iLoad, IFNULL(s.iInherit, 0) AS iInherit, IFNULL(s.AutoText, '') AS AutoText
+      FROM AD_tblTransList t
+      LEFT JOIN AD_tblTransSetup s ON s.TransID = t.TransID
+     ORDER BY t.ModuleID, t.iRow, t.TransID;
+END //
+
+CREATE PROCEDURE AD_spTransSetup_Get(IN TransID VARCHAR(10))
+BEGIN
+    SELECT t.TransID, IFNULL(s.CodeID, '') AS CodeID, IFNULL(s.iData, 1) AS iData, IFNULL(s.IsAuto, TRUE) AS IsAuto,
+           IFNULL(s.IsApp, TRUE) AS IsApp, IFNULL(s.iMsg, 1) AS iMsg, IFNULL(s.iLoad, 0) AS iLoad, IFNULL(s.iInherit, 0) AS iInherit,
+           IFNULL(s.AutoText, '') AS AutoText
+      FROM AD_tblTransList t
+      LEFT JOIN AD_tblTransSetup s ON s.TransID = t.TransID
+     WHERE t.TransID = TransID;
+END //
+
+-- One grid row: saved (a deleted row drops the transaction's setup).
+CREATE PROCEDURE AD_spTransSetup_Save(IN TransID VARCHAR(10), IN CodeID VARCHAR(10), IN iData TINYINT, IN IsAuto BOOLEAN, IN IsApp BOOLEAN,
+    IN iMsg TINYINT, IN iLoad TINYINT, IN iInherit TINYINT, IN AutoText VARCHAR(50), IN RowState VARCHAR(20))
+BEGIN
+    IF IFNULL(RowState, '') = 'Deleted' THEN
+        DELETE s FROM AD_tblTransSetup s WHERE s.TransID = TransID;
+    ELSE
+        INSERT INTO AD_tblTransSetup (TransID, CodeID, iData, IsAuto, IsApp, iMsg, iLoad, iInherit, AutoText)
+        VALUES (TransID, IFNULL(CodeID, ''), IFNULL(iData, 1), IFNULL(IsAuto, 0), IFNULL(IsApp, 0), IFNULL(iMsg, 0), IFNULL(iLoad, 0),
+                IFNULL(iInherit, 0), IFNULL(AutoText, ''))
+        ON DUPLICATE KEY UPDATE CodeID = VALUES(CodeID), iData = VALUES(iData), IsAuto = VALUES(IsAuto), IsApp = VALUES(IsApp),
+                iMsg = VALUES(iMsg), iLoad = VALUES(iLoad), iInherit = VALUES(iInherit), AutoText = VALUES(AutoText);
+    END IF;
 END //
 
 DELIMITER ;

@@ -1,5 +1,5 @@
 Option Compare Text
-Imports Welvotro.Libs, Welvotro.Libs.JS_Funs, Welvotro.Libs.JS_Common
+Imports Welvotro.Libs, Welvotro.Libs.JS_Funs, Welvotro.Libs.JS_Common, Welvotro.CL
 
 ''' <summary>
 ''' Quy trình duyệt: the approval rules (menu, branch, level) with their approvers and the users

@@ -1,5 +1,5 @@
 Option Compare Text
-Imports Welvotro.Libs
+Imports Welvotro.Libs, Welvotro.CL
 
 ''' <summary>
 ''' Phân quyền menu: the rights of one user, by branch and menu, for the chosen module.

@@ -1,5 +1,5 @@
 Option Compare Text
-Imports Welvotro.Libs
+Imports Welvotro.Libs, Welvotro.CL
 
 ''' <summary>
 ''' Phiên làm việc: picks the branch, period and working date of the session (iRange goes to the

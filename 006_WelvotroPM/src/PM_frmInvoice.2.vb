@@ -6,9 +6,9 @@ Imports DevExpress
 Partial Public Class PM_frmInvoice
     Inherits Welvotro.Libs.JS_Form
 
-    Private Property List As PM_clsInvoice
-    Private Property Dev As GA_clsEntryDev
-    Private Property Calc As PM_Calc
+    Private Property List As New PM_clsInvoice
+    Private Property Dev As New GA_clsEntryDev
+    Private Property Calc As New PM_Calc(False)
 
     ''' <summary>
     ''' Loads vendor rows from JS_dtObject into the supplier and debtor pickers. It runs again after

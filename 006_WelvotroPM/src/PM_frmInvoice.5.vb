@@ -8,9 +8,6 @@ Imports Welvotro.Libs
 Partial Public Class PM_frmInvoice
     Inherits JS_Form
 
-    Private Property List As PM_clsInvoice
-    Private Property Dev As GA_clsEntryDev
-
     Private Sub JS_ActionBar1_StatusChanged(ByVal Sender As Object, ByVal e As EventArgs) Handles JS_ActionBar1.StatusChanged
         JS_Common.JS_ErrorPro.Clear()
         flpTools.HidePopup()

@@ -26,10 +26,10 @@ Partial Public Class PM_frmOrder
     Inherits Libs.JS_Form
 
 #Region "Declarations"
-    Private Property List As PM_clsOrder
-    Private Property Calc As PM_Calc
-    Private Property iColor As AP.AP_iColor
-    Private Property Frw As AP.AP_clsFramework
+    Private Property List As New PM_clsOrder
+    Private Property Calc As New PM_Calc(True)
+    Private Property iColor As New AP.AP_iColor
+    Private Property Frw As New AP.AP_clsFramework
 #End Region
 #Region "Method"
     Private Sub IniCached()

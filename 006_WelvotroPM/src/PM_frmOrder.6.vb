@@ -11,11 +11,6 @@ Imports Welvotro.Libs
 Partial Public Class PM_frmOrder
     Inherits JS_Form
 
-    Private Property List As PM_clsOrder ' Class list
-
-    Private Property Calc As PM_Calc
-    Private Property Frw As AP_clsFramework
-
 #Region " Event Main "
     Private Sub btnDebtBal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDebtBal.Click
         ' Check Valid and Save before run function

@@ -26,17 +26,4 @@ Partial Public Class PM_frmOrder
 
     Friend WithEvents btnDefault As Welvotro.Libs.JS_Button
     Friend WithEvents btnBank As Welvotro.Libs.JS_Button
-
-#Region "Modules"
-    ''' <summary>
-    ''' These module objects are not designer controls, and none is created here, so each stays
-    ''' Nothing until it is assigned. Until then, none of their events reaches a handler. Because
-    ''' they are WithEvents, assigning a new instance moves every Handles-bound handler from the old
-    ''' object to the new one. Setting one back to Nothing detaches those handlers.
-    ''' </summary>
-    Private WithEvents List As PM_clsOrder
-    Private WithEvents Calc As PM_Calc
-    Private WithEvents iColor As AP.AP_iColor
-    Private WithEvents Frw As AP.AP_clsFramework
-#End Region
 End Class

@@ -6,10 +6,10 @@ Imports Welvotro.AP
 Partial Public Class PM_frmReceive
     Inherits Libs.JS_Form
 
-    Private Property List As PM_clsReceive
-    Private Property Dev As GA_clsEntryDev
-    Private Property Calc As PM_Calc
-    Private Property Frw As AP_clsFramework
+    Private Property List As New PM_clsReceive
+    Private Property Dev As New GA_clsEntryDev
+    Private Property Calc As New PM_Calc(True)
+    Private Property Frw As New AP_clsFramework
 
 #Region "Search changed events"
     Private Sub Object_DataLoad()

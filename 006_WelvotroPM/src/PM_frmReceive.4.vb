@@ -10,7 +10,6 @@ Imports Welvotro.PM.PM_Shared
 Partial Public Class PM_frmReceive
     Inherits Libs.JS_Form
 
-    Dim Frw As AP_clsFramework
 #Region "DgvItem"
 
     Private Function IsCheckDetail() As Boolean

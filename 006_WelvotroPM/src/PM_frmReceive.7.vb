@@ -4,10 +4,6 @@
 Partial Public Class PM_frmReceive
     Inherits Libs.JS_Form
 
-    Private WithEvents List As PM_clsReceive
-    Private WithEvents Dev As AP.GA_clsEntryDev
-    Private WithEvents Calc As PM_Calc
-
     Private Sub btnExcel_Click(sender As Object, e As EventArgs) Handles btnExcel.Click
         If Not BefSave(1) Then Exit Sub
         ' Keep the flyout open while the import dialog has focus; the option is restored after the

@@ -12,6 +12,7 @@ Imports DevExpress.XtraGrid.Views.Grid
 Imports Welvotro.Libs
 
 #End Region
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class PM_frmReceiveGIR
     Inherits JS_Form
 

@@ -7,10 +7,10 @@ Imports Welvotro.Libs
 Partial Public Class PM_frmRequest
     Inherits Libs.JS_Form
 
-    Private Property List As PM_clsRequest
-    Private Property iColor As AP_iColor
-    Private Property QtyCalc1 As AP_QtyCalc
-    Private Property Frw As AP_clsFramework
+    Private Property List As New PM_clsRequest
+    Private Property iColor As New AP_iColor
+    Private Property QtyCalc1 As New AP_QtyCalc
+    Private Property Frw As New AP_clsFramework
     ''' <summary>
     ''' Rebinds the department and staff lookups from the shared object table. Both lookups are
     ''' rebuilt on every call, so refreshing either one reloads both.

@@ -8,10 +8,6 @@ Imports DevExpress.XtraGrid.Views.Grid
 Partial Public Class PM_frmRequest
     Inherits Welvotro.Libs.JS_Form
 
-    Private WithEvents List As PM_clsRequest
-    Private WithEvents QtyCalc1 As AP_QtyCalc
-    Private WithEvents Frw As AP_clsFramework
-
 #Region "Declare"
     Private Sub Item_DataLoad()
         Dim slkItemID As JS_SearchX = TryCast(dgbItem.Columns.Item("ItemID").ColumnEdit, JS_SearchX)

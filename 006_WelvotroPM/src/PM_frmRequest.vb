@@ -64,15 +64,4 @@ Partial Public Class PM_frmRequest
     Friend WithEvents dgvProjID As Libs.JS_GridView
     Friend WithEvents prgPR As DevExpress.XtraEditors.ProgressBarControl
     Friend WithEvents btnGet As Libs.JS_Button
-
-    ''' <summary>
-    ''' These are auto-implemented properties, so each one stays Nothing until something assigns it.
-    ''' Reading a member through one of them before that raises a NullReferenceException. Being
-    ''' Private, they are reachable only from code inside this class, including its other partial
-    ''' declarations.
-    ''' </summary>
-    Private Property List As PM_clsRequest
-    Private Property iColor As AP.AP_iColor
-    Private Property QtyCalc1 As AP.AP_QtyCalc
-    Private Property Frw As AP.AP_clsFramework
 End Class

@@ -6,12 +6,6 @@ Imports System.Data.SqlClient
 Partial Public Class PM_frmReturn
     Inherits Welvotro.Libs.JS_Form
 
-    Private Property List As PM_clsReceive
-    Private Property Dev As GA_clsEntryDev
-    Private Property Calc As PM_Calc
-    Private Property IV As IM_clsItemInstant
-    Private Property Frw As AP_clsFramework
-
 #Region "Kiểm kê buộc"
 
     Private Sub Object_DataLoad()

@@ -288,7 +288,7 @@ Public Class DM_rptAPDue
                 Dim row As DataRow = dgbGrid.GetDataRow(e.RowHandle)
                 ' A negative day difference means the due date is before today's date, not the
                 ' report's Date2. For example, a date due yesterday gives -1 and is shaded.
-                If DateDiff(vbDay, Today, CType(row("DueDate"), Date)) < 0 Then
+                If DateDiff(DateInterval.Day, Today, CType(row("DueDate"), Date)) < 0 Then
                     ' Both colours are set so the cell fill is solid rather than a gradient.
                     e.Appearance.BackColor = Color.Tomato : e.Appearance.BackColor2 = Color.Tomato
                 End If

@@ -6,11 +6,6 @@ Imports Welvotro.SS
 Partial Public Class SM_frmDelivery
     Inherits Welvotro.Libs.JS_Form
 
-    Private Property List As SM_clsDelivery
-    Private Property Dev As GA_clsEntryDev
-    Private Property CalcSM As SM_Calc
-    Private Property Instant As IM_clsItemInstant
-    Private Property Frw As AP_clsFramework
 #Region "Form Load - Display"
     Private Sub Object_DataLoad()
         ' The ReceiverID column's editor must be a JS_SearchX; otherwise TryCast yields Nothing
@@ -178,9 +173,9 @@ Partial Public Class SM_frmDelivery
         DockPanel1.Visibility = DevExpress.XtraBars.Docking.DockVisibility.AutoHide
     End Sub
     Private Sub Thrilldown()
-        ' This skips the jump when there is no EntryID, or when iStatus is past Modify.
+        ' This skips the jump when there is no EntryID, or when iStatus is past View.
         If MenuAllow.EntryID.Equals("") Then Exit Sub
-        If iStatus > JS_Status.Modify Then Exit Sub
+        If iStatus > JS_Status.View Then Exit Sub
         Dim AND1 As New JS_Find
         With AND1
             .DataField = "DocumentID"

@@ -9,9 +9,6 @@ Imports Welvotro.CL
 Partial Public Class SM_frmDelivery
     Inherits JS_Form
 
-    Private WithEvents List As SM_clsDelivery
-    Private WithEvents Frw As AP_clsFramework
-
     Private Sub GridItem()
         With dgcItem
             .Dock = DockStyle.Fill

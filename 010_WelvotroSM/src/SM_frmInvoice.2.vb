@@ -12,9 +12,6 @@ Partial Public Class SM_frmInvoice
     Inherits Libs.JS_Form
 
 #Region " Khai Bao Bien (biStatus) "
-    Private Property List() As SM_clsInvoice
-    Private Property Dev() As AP.GA_clsEntryDev
-    Private Property CalcSM() As SM_Calc
 #End Region
 
 #Region " Khai Bao Bien Thu Tuc Noi Bo Trong (iPro) "

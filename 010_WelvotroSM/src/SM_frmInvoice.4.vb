@@ -17,9 +17,9 @@ Partial Public Class SM_frmInvoice
     Inherits JS_Form
 
     ' Dim
-    Private WithEvents List As SM_clsInvoice
-    Private WithEvents Dev As Welvotro.AP.GA_clsEntryDev
-    Private WithEvents CalcSM As SM_Calc
+    Private WithEvents List As New SM_clsInvoice
+    Private WithEvents Dev As New Welvotro.AP.GA_clsEntryDev
+    Private WithEvents CalcSM As New SM_Calc
 
     Private Sub cmbOrglID_TextChanged(sender As Object, e As EventArgs) Handles cmbOrglID.TextChanged
         ' The rate is fixed for VND and can only be edited while the form is in add or edit

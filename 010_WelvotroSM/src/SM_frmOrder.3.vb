@@ -17,13 +17,6 @@ Imports System.Windows.Forms
 Partial Public Class SM_frmOrder
     Inherits Libs.JS_Form
 
-    Private Property List As SM_clsOrder
-    Private Property CalcSM As SM_Calc
-    Private Property iColor As AP_iColor
-    Private Property Instant As IM_clsItemInstant
-    Private Property Frw As AP_clsFramework
-    Private Property Worker As BackgroundWorker
-
     Private Sub Object_DataLoad()
         ' In VB each variable declared with As New gets its own instance, so the five lookups do
         ' not share a loader.

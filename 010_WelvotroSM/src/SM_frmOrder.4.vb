@@ -15,9 +15,6 @@ Partial Public Class SM_frmOrder
     Inherits JS_Form
 
 #Region "Init form"
-    Private Property List As SM_clsOrder
-    Private Property Frw As AP_clsFramework
-
     Private Sub ListBind()
         ' Each control is bound once. Adding a second binding to the same property of a control
         ' makes WinForms throw, so this runs only once per form.

@@ -49,14 +49,6 @@ Partial Public Class SM_frmOrder
     Friend WithEvents txtDevRemark As Welvotro.Libs.JS_MemoText
 
 #Region " Variable Area "
-    'Business Class
-    Private WithEvents _List As SM_clsOrder
-    ''' <summary>
-    ''' Because _List and _CalcSM are WithEvents, their events can be handled with Handles clauses.
-    ''' Replacing either instance moves the handlers to the new object, and setting it to Nothing
-    ''' detaches them.
-    ''' </summary>
-    Private WithEvents _CalcSM As SM_Calc
 #End Region
 
 

@@ -6,9 +6,9 @@ Imports Welvotro.Libs.JS_Funs
 Partial Public Class SM_frmQuote
     Inherits Welvotro.Libs.JS_Form
 
-    Private WithEvents List As SM_clsQuote
-    Private WithEvents CalcSM As SM_Calc
-    Private WithEvents Frw As AP.AP_clsFramework
+    Private WithEvents List As New SM_clsQuote
+    Private WithEvents CalcSM As New SM_Calc
+    Private WithEvents Frw As New AP.AP_clsFramework
 
     Private Sub Object_DataLoad()
         '------------------------ Load Object

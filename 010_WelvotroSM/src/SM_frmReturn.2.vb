@@ -5,38 +5,6 @@ Imports DevExpress.XtraGrid.Views.Base
 Partial Public Class SM_frmReturn
     Inherits Libs.JS_Form
 
-    Private Property List As SM_clsDelivery
-        Get
-            Return _List
-        End Get
-        Set(ByVal value As SM_clsDelivery)
-            _List = value
-        End Set
-    End Property
-    Private Property Dev As GA_clsEntryDev
-        Get
-            Return _Dev
-        End Get
-        Set(ByVal value As GA_clsEntryDev)
-            _Dev = value
-        End Set
-    End Property
-    Private Property CalcSM As SM_Calc
-        Get
-            Return _CalcSM
-        End Get
-        Set(ByVal value As SM_Calc)
-            _CalcSM = value
-        End Set
-    End Property
-    Private Property Frw As AP_clsFramework
-        Get
-            Return _Frw
-        End Get
-        Set(ByVal value As AP_clsFramework)
-            _Frw = value
-        End Set
-    End Property
 
 #Region " Combo DataLoad "
 

@@ -12,7 +12,7 @@ Imports Welvotro.Libs
 Partial Public Class SM_frmReturn
     Inherits JS_Form
 
-    Private WithEvents List As SM_clsDelivery
+    Private WithEvents List As New SM_clsDelivery
     Private Sub GridItem()
         With dgcItem
             .Dock = DockStyle.Fill

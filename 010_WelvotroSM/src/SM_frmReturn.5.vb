@@ -17,8 +17,8 @@ Imports DevExpress.XtraGrid
 Partial Public Class SM_frmReturn
     Inherits Libs.JS_Form
 
-    Private WithEvents CalcSM As SM_Calc
-    Private WithEvents Frw As AP.AP_clsFramework
+    Private WithEvents CalcSM As New SM_Calc
+    Private WithEvents Frw As New AP.AP_clsFramework
 #Region "ĐƯA GRID CHI PHÍ BÁN HÀNG VÀO MODULE"
     Private Sub GridCom()
         dgcCom.Dock = DockStyle.Fill

@@ -19,7 +19,7 @@ Partial Public Class SM_frmReturn
 #End Region
 
 #Region "Private Variables"
-    Private WithEvents Dev As AP.GA_clsEntryDev
+    Private WithEvents Dev As New AP.GA_clsEntryDev
 
     Delegate Sub CallBack()
 #End Region

@@ -131,7 +131,7 @@ Public Class SM_rpt68Logs
                 dgbGrid.ExpandAllGroups()
                 ' The filter panel auto-hides only when rows came back, so an empty result leaves
                 ' the filters in view.
-                If dgbGrid.RowCount > 0 Then DockPanel1.Visibility = DockVisibility.AutoHide
+                If dgbGrid.RowCount > 0 Then DockPanel1.Visibility = Docking.DockVisibility.AutoHide
             Case 3
                 Dim PivotPara As New FR_clsPivot
                 With PivotPara

@@ -53,10 +53,10 @@ Public Class Hilo_Push
 
                     Dim _dataStr As String = _obj.Data.ToString()
                     ' Data arrives as a one-item list, so the "[" and "]" lines are stripped to
-                    ' leave a single object that deserializes as Hilo_InvResult. This relies on
-                    ' the text using CRLF line breaks around the brackets.
-                    _dataStr = Replace(_dataStr, "[" & vbCrLf, "")
-                    _dataStr = Replace(_dataStr, vbCrLf & "]", "")
+                    ' leave a single object that deserializes as Hilo_InvResult. ToString breaks
+                    ' the lines with Environment.NewLine.
+                    _dataStr = Replace(_dataStr, "[" & Environment.NewLine, "")
+                    _dataStr = Replace(_dataStr, Environment.NewLine & "]", "")
                     Dim _invRs As Hilo_InvResult =
                             JsonConvert.DeserializeObject(Of Hilo_InvResult)(_dataStr)
                     Dim _inv As New EV_InvInfo
@@ -116,8 +116,8 @@ Public Class Hilo_Push
                 Dim _dataStr As String = _obj.Data.ToString()
                 ' Strips the list brackets so the single item deserializes as one Hilo_InvResult,
                 ' as in InvPus.
-                _dataStr = Replace(_dataStr, "[" & vbCrLf, "")
-                _dataStr = Replace(_dataStr, vbCrLf & "]", "")
+                _dataStr = Replace(_dataStr, "[" & Environment.NewLine, "")
+                _dataStr = Replace(_dataStr, Environment.NewLine & "]", "")
                 Dim _invRs As Hilo_InvResult =
                         JsonConvert.DeserializeObject(Of Hilo_InvResult)(_dataStr)
                 ' The message reports the provider's cancellation even if ConfirmDes then fails to
@@ -168,8 +168,8 @@ Public Class Hilo_Push
                     Dim _dataStr As String = _obj.Data.ToString()
                     ' Strips the list brackets so the single item deserializes as one
                     ' Hilo_InvResult, as in InvPus.
-                    _dataStr = Replace(_dataStr, "[" & vbCrLf, "")
-                    _dataStr = Replace(_dataStr, vbCrLf & "]", "")
+                    _dataStr = Replace(_dataStr, "[" & Environment.NewLine, "")
+                    _dataStr = Replace(_dataStr, Environment.NewLine & "]", "")
                     Dim _invRs As Hilo_InvResult =
                         JsonConvert.DeserializeObject(Of Hilo_InvResult)(_dataStr)
                     Dim _inv As New EV_InvInfo

@@ -568,7 +568,7 @@ Add:
             .List.MenuID = "CLI"
             .List.Except = "((IsLocked=0) AND (iItem IN (7,8)))"
             If .ShowDialog() = Windows.Forms.DialogResult.OK Then
-                For Each Str In .SelectedList
+                For Each Str As String In .SelectedList
                     ItemAddRow(1)
                     ' Uses the table's last index as the grid row handle, which assumes the grid
                     ' shows rows in table order. Setting the value fires CellValueChanged, which

@@ -142,7 +142,7 @@ Public Class MZ_rptItemM
                     .PivotTitle = Me.Text
                     ' This form's name has no "_frm", so the pivot file name is the form name
                     ' unchanged.
-                    .PivotFile = Replace(Me.Name, "_frm", "_rpt")
+                    .PivotFile = Strings.Replace(Me.Name, "_frm", "_rpt")
                     .Date1 = ParaFR.Date1
                     .Date2 = ParaFR.Date2
                     ' The pivot reads the table named from the same output name passed to the

@@ -25,8 +25,6 @@ Partial Public Class IM_frmInside
     Friend WithEvents cldEntryTime As Welvotro.Libs.JS_TimeEdit
     Friend WithEvents btnSum As Welvotro.Libs.JS_Button
 
-    Private Property List As IM_clsInside
-
     '12.Barcode dgcItem
     Private Sub BarScan1_Barcode() Handles BarScan1.ItemLoad
         If BarScan1.ItemID.Equals("") Then Exit Sub

@@ -44,7 +44,7 @@ Public Module IM_Menu
             Case "IM25" : _Form = New IM_rpt25Cycle
 
             Case "IM27" : _Form = New IM_rpt27Record
-            Case "IM28" : _Form = New IM_rpt28Adjust
+            Case "IM28" : _Form = New IM_rptRecordAdj
             Case "IM29" : _Form = New IM_rpt29Analysis
 
             Case "IM42" : _Form = New IM_rpt42IStrial

@@ -194,5 +194,32 @@ Public Module IM_Print
         End With
     End Sub
 
+    ''' <summary>
+    ''' The stock of an item by location (IM_rptLocalTrial), drilled down from a lot report's row under
+    ''' that report's menu; the same open-or-reuse steps as IM_Ledger.
+    ''' </summary>
+    Public Sub IM_Local(ByVal paraFR As JS_ParaFR)
+        Dim menuAllow As New JS_MenuAllow
+        With menuAllow
+            .MenuID = paraFR.MenuID
+            .UserID = JS_LoginID
+            .BranchID = paraFR.BranchID
+            .AllowGet()
+            If Not .IsRun Then Exit Sub
+        End With
+        Dim frm_Rpt As Object = JS_GetOpenedForm("IM_rptLocalTrial")
+        If frm_Rpt Is Nothing Then
+            frm_Rpt = New IM_rptLocalTrial
+        End If
+        With frm_Rpt
+            .MenuAllow = menuAllow
+            .ParaFR = paraFR
+            .ParaFR.IsThrilldown = True
+            .MdiParent = JS_MainForm
+            .Show()
+            .Activate()
+            .ParaFR.IsThrilldown = False
+        End With
+    End Sub
 
 End Module

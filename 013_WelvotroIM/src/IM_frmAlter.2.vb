@@ -7,13 +7,6 @@ Imports Welvotro.Libs
 Partial Public Class IM_frmAlter
     Inherits Libs.JS_Form
 
-    Private Property List As IM_clsAlter
-
-    Private Property Dev As AP.GA_clsEntryDev
-    Private Property IV As AP.IM_clsItemInstant
-    Private Property Frw As AP.AP_clsFramework
-
-    Private Property CalcIM As IM_Calc
     '----------------------------------------------------- CACHE
     Private Sub Cache_Load()
         Object_Load()               ' Load : Đối tượng - bộ phận

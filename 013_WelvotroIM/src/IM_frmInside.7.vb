@@ -4,9 +4,6 @@ Imports Welvotro.Libs
 Partial Public Class IM_frmInside
     Inherits Libs.JS_Form
 
-    Private WithEvents List As IM_clsInside
-    Private WithEvents Dev As AP.GA_clsEntryDev
-    Private WithEvents CalcIM As IM_Calc
     Public Delegate Sub CallBack()
 
 #Region " Load "

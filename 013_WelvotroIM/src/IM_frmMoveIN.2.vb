@@ -10,12 +10,6 @@ Partial Public Class IM_frmMoveIN
 
 #Region " Class & Struct"
 
-    Private Property List As IM_clsMove
-    Private Property Dev As GA_clsEntryDev
-    Private Property IV As IM_clsItemInstant
-
-    Private Property CalcIM As IM_Calc
-    Private Property Frw As AP_clsFramework
 #End Region
 
 #Region "Lookup"

@@ -13,11 +13,6 @@ Imports DevExpress.XtraEditors
 Partial Public Class IM_frmMoveIN
     Inherits Welvotro.Libs.JS_Form
 
-    Private WithEvents List As IM_clsMove
-    Private WithEvents Dev As GA_clsEntryDev
-    Private WithEvents IV As IM_clsItemInstant
-    Private WithEvents CalcIM As IM_Calc
-    Private WithEvents Frw As AP_clsFramework
 
 #Region "Menu button"
     ''' <summary>

@@ -25,11 +25,6 @@ Imports System.ComponentModel
 Partial Public Class IM_frmMoveIT
     Inherits Welvotro.Libs.JS_Form
 
-    Private WithEvents List As IM_clsMove
-    Private WithEvents Dev As GA_clsEntryDev
-    Private WithEvents IV As IM_clsItemInstant
-    Private WithEvents Frw As AP_clsFramework
-    Private WithEvents CalcIM As IM_Calc
 
     ''' <summary>
     ''' Must run only once per form: every call adds another apply button to the IdentityID column

@@ -431,7 +431,7 @@ L1:
     Private Sub btnSet_Click(sender As Object, e As EventArgs) Handles btnSet.Click
         Call MenuAllow.SetStatusBar("") ' Thực hiện gọi hàm trong Mỗi Form
         If iStatus <= 1 Then Exit Sub
-        If ErrorValidate(slkIEmodeID) Then Exit Sub
+        If JS_ErrorValidate(slkIEmodeID) Then Exit Sub
 
         [List].ItemData.AcceptChanges()
         For Each drIt As DataRow In [List].ItemData.Rows

@@ -15,12 +15,6 @@ Imports Welvotro.Libs
 Partial Public Class IM_frmMoveIX
     Inherits Libs.JS_Form
 
-    Private Property List As IM_clsMove
-    Private Property Dev As GA_clsEntryDev
-    Private Property IV As IM_clsItemInstant
-    Private Property Frw As AP_clsFramework
-    Private Property CalcIM As IM_Calc
-    Private Property iColor As AP_iColor
 #Region "INITIALIZATION"
 
     ''' <summary>

@@ -15,7 +15,6 @@ Imports DevExpress.XtraGrid.Views.Base
 Partial Public Class IM_frmMoveIX
     Inherits Libs.JS_Form
 
-    Private Property List As IM_clsMove
 
     Private Sub btnMulti_Click(sender As Object, e As EventArgs) Handles btnMulti.Click
         ' Outer clicks must not close the flyout while the item dialog is open; this is set back

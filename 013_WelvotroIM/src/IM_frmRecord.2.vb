@@ -14,8 +14,6 @@ Imports Welvotro.CL
 Partial Public Class IM_frmRecord
     Inherits JS_Form
 
-    Private Property List As IM_clsRecord
-    Private Property QtyCalc As AP_QtyCalc
 
     Private Sub Object_DataLoad()
         With New CL_slkObjectList
@@ -127,7 +125,7 @@ Partial Public Class IM_frmRecord
             .IsAllow = True
             .Combo = cmbStoreID
             ' Stores whose iStore is 2, 3 or 4 are left out of the list.
-            .DataSet(JS_Data.JS_Linq2Table(From row In JS_dtStore Where Not ({2, 3, 4}).Contains(row.Field(Of Byte)("iStore")) Select (row), JS_dtStore))
+            .DataSet(JS_Data.JS_Linq2Table(From row In JS_dtStore Where Not ({2, 3, 4}).Contains(row.Field(Of Byte)("iStore")) Select row, JS_dtStore))
         End With
         With New AP_cmbSystemList
             .Combo = cmbiData
@@ -180,7 +178,7 @@ Partial Public Class IM_frmRecord
         JS_ActionBar1.DataSource = List.ListBind
     End Sub
 
-    Private Sub DetailLoad(ByVal isTemp As Boolean)
+    Private Sub DetailLoad(Optional ByVal isTemp As Boolean = False)
         ' Detail is not loaded until the form has been shown.
         If (Not IsShowed) Then Return
         List.ItemLoad(isTemp)
@@ -220,7 +218,7 @@ Partial Public Class IM_frmRecord
         List.ListWrite()
     End Sub
 
-    Private Function BefSave(ByVal _Step As Byte) As Boolean
+    Private Function BefSave(Optional ByVal _Step As Byte = 0) As Boolean
         JS_ErrorPro.Clear()
         BefSave = False
         List.ListWrite()

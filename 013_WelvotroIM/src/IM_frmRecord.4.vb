@@ -14,8 +14,6 @@ Imports Welvotro.AP.AP_Shared
 Partial Public Class IM_frmRecord
     Inherits Welvotro.Libs.JS_Form
 
-    Private WithEvents List As IM_clsRecord
-    Private WithEvents QtyCalc As AP_QtyCalc
 
     Private Sub JS_ActionBar1_ClickEditBef(ByVal Sender As Object, ByVal e As System.EventArgs) Handles JS_ActionBar1.ClickEditBef
         If tabList.SelectedTabPage Is pageDoc Then DetailLoad()

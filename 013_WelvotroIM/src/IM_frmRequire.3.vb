@@ -15,10 +15,6 @@ Imports DevExpress.XtraEditors.Repository
 Partial Class IM_frmRequire
     Inherits Welvotro.Libs.JS_Form
 
-    Private Property List As IM_clsRequire
-    Private Property Frw As AP.AP_clsFramework
-    Private Property QtyCalc As AP.AP_QtyCalc
-    Private Property iColor As AP.AP_iColor
 
 #Region "DataLoad"
     ''' <summary>

@@ -536,7 +536,7 @@ L0:
         ' from the form header.
         Dim oPara As New JS_ParaFR With {
             .ReportID = sender.Tag, .SessionID = JS_Funs.JS_NewID, .PeriodID = JS_PeriodID, .Date1 = cldDocumentDate.DateTime, .Date2 = JS_EndDate,
-            .BranchID = oRow("BranchID"), .EntryID = oRow("DocumentID"), .iData = 1, .iFilter = 0, .iReport = 1, .iReturn = vPrintMenu(), .IsChecked = False, .IsBranch = False, .IsReturn = False, .CanPrt = MenuAllow.IsPrt,
+            .BranchID = oRow("BranchID"), .EntryID = oRow("DocumentID"), .iData = 1, .iFilter = 0, .iReport = 1, .iReturn = Frw.vPrintMenu(), .IsChecked = False, .IsBranch = False, .IsReturn = False, .CanPrt = MenuAllow.IsPrt,
             .OptionText = Me.Text & ": " & .EntryID}
 
         ' Only the "IM42" tag prints. Menu "IS" uses layout 42 and every other menu uses layout

@@ -6,6 +6,8 @@ Public Class IM_frmViewAvg2
     Public Property Date2 As Date
     Public Property iData As Byte
     Public Property iStep As Integer = -1
+    ''' <summary>Costs by lot (@IsLot); IM_frmViewAvg1 runs the same screen with it off.</summary>
+    Protected Property IsLot As Boolean = True
 
     Private Property ItemAVG As New IM_clsViewAvg
     Private Property Time1 As Date
@@ -262,7 +264,7 @@ Public Class IM_frmViewAvg2
             .IsReturn = chkIsDel.Checked
             .IsFooterPrt = chkIsExpII.Checked
             .IsReturn = chkNoneSet.Checked
-            .IsThrilldown = True
+            .IsThrilldown = IsLot
         End With
         ' Costing must finish before the balancing vouchers are created; a failed step stops here
         ' and leaves its own message on the bar.

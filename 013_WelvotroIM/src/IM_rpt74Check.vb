@@ -45,7 +45,7 @@ Public Class IM_rpt74Check
         End With
 
 
-        AP_DateTime1.Date1 = JS_CurrentDate()
+        AP_DateTime1.Date1 = JS_CurrentDate
         AP_DateTime1.Date2 = Func.AP_SvrDate
 
     End Sub

@@ -1,6 +1,8 @@
 Public Class IM_rptRecordAdj
     Private Property DataList As DataTable = New DataTable
     Public Property ParaFR As Welvotro.Libs.JS_ParaFR = New Libs.JS_ParaFR
+    ''' <summary>The report's procedure; it also fills z&lt;OutputName&gt;_IM_tmp&lt;name after IM_rpt&gt;2 for the pivot.</summary>
+    Protected Property ProcName As String = "IM_rptRecordAdj"
     Private Sub Me_Load(sender As Object, e As EventArgs) Handles Me.Load
         With AP_Branch1
             .Listed.SessionID = ParaFR.SessionID
@@ -145,7 +147,7 @@ Public Class IM_rptRecordAdj
                     ' The pivot reads the z<OutputName>_IM_tmpRecordAdj2 table rather than
                     ' DataList, so it depends on RunSP having just been called with the same
                     ' @OutputName.
-                    .PivotStr = "SELECT * FROM [z" & Libs.JS_Common.JS_OutputName & "_IM_tmpRecordAdj2]"
+                    .PivotStr = "SELECT * FROM [z" & Libs.JS_Common.JS_OutputName & "_IM_tmp" & Mid(ProcName, 7) & "2]"
                 End With
                 Call FR.MenuFR.PivotShow(FrmPivot)
             Case Else
@@ -158,7 +160,7 @@ Public Class IM_rptRecordAdj
         Try
             With Libs.JS_Common.JS_SVR
                 .SqlCmdType = CommandType.StoredProcedure
-                .SqlText = "IM_rptRecordAdj"
+                .SqlText = ProcName
                 .SqlParaClear()
                 .SqlParaAdd("@SessionID", ParaFR.SessionID)
                 .SqlParaAdd("@Date1", ParaFR.Date1)

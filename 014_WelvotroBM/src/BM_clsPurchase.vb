@@ -193,7 +193,7 @@ Public Class BM_clsPurchase
                               .ReportID = MenuID
                               }
 
-    FR.MenuFR.ReportShow(fr)
+    Welvotro.FR.MenuFR.ReportShow(fr)
   End Sub
   Private Function PrintSP() As Boolean
     With JS_SVR

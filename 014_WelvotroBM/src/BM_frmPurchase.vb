@@ -42,7 +42,7 @@ Public Class BM_frmPurchase
     End Sub
 
     Private Sub ComboLoad()
-        Dim cmb As New AD.AD_cmbBranchList
+        Dim cmb As New CL.AD_cmbBranchList
         With cmb
             .MenuID = MenuAllow.MenuID
             .Combo = cmbBranchID
@@ -52,7 +52,7 @@ Public Class BM_frmPurchase
             .DataLoad()
         End With
 
-        Dim cmbPeriod As New AD.AD_cmbPeriodList
+        Dim cmbPeriod As New CL.AD_cmbPeriodList
         With cmbPeriod
             .Combo = cmbPeriodID
             .iRange = 3

@@ -27,7 +27,7 @@ Public Class CB_Calc
         Select Case _Column
             Case "OrglAmt1"
                 With OrglCalc
-                    .Calc()
+                    .Calc(1)
                     _DataRow("BaseAmt1") = .BaseAmt
 
                     ' Runs only when the row's currency isn't VND and matches the class OrglID.
@@ -40,7 +40,7 @@ Public Class CB_Calc
                             .OrglRate = OrglRate
                             .OrglAmt = _DataRow("OrglAmt1")
                             .BaseAmt = _DataRow("BaseAmt1")
-                            .Calc()
+                            .Calc(1)
                         End With
 
                         ' .BaseAmt now holds the class-rate result, while BaseAmt1 still holds the
@@ -73,7 +73,7 @@ Public Class CB_Calc
         Select Case _Column
             Case "OrglAmt2"
                 With OrglCalc
-                    .Calc()
+                    .Calc(1)
                     _DataRow("BaseAmt2") = .BaseAmt
                 End With
 
@@ -120,7 +120,7 @@ Public Class CB_Calc
         Select Case _ColName
             Case "VatID", "OrglAmt1", "BaseAmt1"
                 'Action_Type VatID, OrglAmt1, BaseAmt1
-                _VatCalc.VatCalc()
+                _VatCalc.VatCalc(True)
                 _Row("BaseAmt1") = _VatCalc.AmtBefVat
                 ' The VAT amount goes unconverted into both OrglAmt2 and BaseAmt2.
                 _Row("OrglAmt2") = _VatCalc.AmtVat

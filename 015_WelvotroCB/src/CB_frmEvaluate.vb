@@ -316,7 +316,7 @@ Public Class CB_frmEvaluate
             .SessionID = List.SessionID : .TransID = Trans.TransID : .MRowID = List.ListPosition()("MRowID") : .iSave = 2
             ' Any failing stage stops the sequence, so the header is saved only after the detail
             ' and Dev saves succeed.
-            If .DataSave() = False Then Exit Sub
+            If .DevSave() = False Then Exit Sub
         End With
         With List : .iSave = 2 : .ListBind.EndEdit()
             ' Clearing the detail after a successful save disables Save, so the same voucher

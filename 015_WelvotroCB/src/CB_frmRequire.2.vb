@@ -9,9 +9,9 @@ Partial Public Class CB_frmRequire
 
 #Region "Member Variables"
 
-    Private Property List As CB_clsRequire
-    Private Property iColor As AP_iColor
-    Private Property Calc As CB_Calc
+    Private Property List As New CB_clsRequire
+    Private Property iColor As New AP_iColor
+    Private Property Calc As New CB_Calc
 
 #End Region
 

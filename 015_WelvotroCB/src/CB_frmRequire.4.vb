@@ -11,9 +11,6 @@ Imports Welvotro.CL
 Partial Public Class CB_frmRequire
     Inherits Welvotro.Libs.JS_Form
 
-    Private Property List As CB_clsRequire
-    Private Property Calc As CB_Calc
-
 #Region "Event Detail"
     ''' <summary>
     ''' Reacts only while a record is being added (iStatus 2) or edited (iStatus 3). Browsing (1)
@@ -380,8 +377,8 @@ L0:
 #End Region
 
 #Region "Bang tong hop ket qua: Detail + Master"
-    Private Property FlyoutPanel As DevExpress.Utils.FlyoutPanel
-    Private Property EntryBar As AP_EntryBar
+    Private Property FlyoutPanel As New DevExpress.Utils.FlyoutPanel
+    Private Property EntryBar As New AP_EntryBar
     ''' <summary>
     ''' EntryBar and FlyoutPanel must already exist before this runs.
     ''' </summary>

@@ -7,14 +7,6 @@ Imports Welvotro.AP
 Partial Public Class CB_frmVoucher
     Inherits Global.Welvotro.Libs.JS_Form
 
-    Private Property List As CB_clsVoucher
-    Private Property Dev As GA_clsEntryDev
-    Private Property Calc As GJ_Calc
-
-
-    Private Property FormID As String
-
-
     'Load Grid']
     Private Sub GridList()
         dgcList.Dock = DockStyle.Fill

@@ -6,8 +6,6 @@ Imports Welvotro.AP
 Partial Public Class CB_frmVoucher
     Inherits Welvotro.Libs.JS_Form
 
-    Private Property List As CB_clsVoucher
-
 #Region "Action form"
     ''' <summary>
     ''' Totals are read from the grid's column summaries, so the check relies on those summaries

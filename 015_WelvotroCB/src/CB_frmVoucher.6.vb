@@ -320,7 +320,7 @@ Partial Public Class CB_frmVoucher
             .TransID = MenuAllow.MenuID
             .MRowID = txtMRowID.Text
             .iSave = iStatus
-            If .DataSave = False Then Exit Sub
+            If .DevSave = False Then Exit Sub
         End With
 
         With List
@@ -438,9 +438,6 @@ Partial Public Class CB_frmVoucher
     End Sub
 
 #Region "EntryBar"
-
-    Private Property FlyoutPanel As DevExpress.Utils.FlyoutPanel
-    Private Property EntryBar As AP_EntryBar
 
     Private Sub EntryBarLoad()
         With EntryBar

@@ -5,8 +5,6 @@ Imports Welvotro.Libs
 Partial Public Class CB_frmVoucher
     Inherits JS_Form
 
-    Private Property List As CB_clsVoucher
-
     Private Sub btnDebt_Click(sender As Object, e As EventArgs) Handles btnDebt.Click
         If Not BefSave(1) Then Exit Sub
         If dgvDetail.RowCount = 0 Then AddRow(True)

@@ -589,6 +589,12 @@ BEGIN
            t.Origin = IFNULL(Origin, ''), t.Remark = IFNULL(Remark, ''), t.Oldcode = IFNULL(Oldcode, ''),
            t.IsLocked = IFNULL(IsLocked, 0)
      WHERE t.ItemID = ItemID;
+    IF EXISTS (SELECT 1 FROM CL_tmpItemListV s WHERE s.SessionID = SessionID) THEN
+        DELETE v FROM CL_tblItemListV v WHERE v.ItemID = ItemID;
+        INSERT INTO CL_tblItemListV (ItemID, ProperID, ValueID)
+        SELECT ItemID, s.ProperID, s.ValueID FROM CL_tmpItemListV s WHERE s.SessionID = SessionID;
+        DELETE s FROM CL_tmpItemListV s WHERE s.SessionID = SessionID;
+    END IF;
 END //
 
 CREATE PROCEDURE CL_spItemList_Del(IN ItemID VARCHAR(50))
@@ -599,6 +605,7 @@ BEGIN
     IF EXISTS (SELECT 1 FROM CL_tblItemLot u WHERE u.ItemID = ItemID) THEN
         SIGNAL SQLSTATE '45000' SET MESSAGE_TEXT = 'Mã này đang được dùng, không xóa được.';
     END IF;
+    DELETE v FROM CL_tblItemListV v WHERE v.ItemID = ItemID;
     DELETE t FROM CL_tblItemList t WHERE t.ItemID = ItemID;
 END //
 

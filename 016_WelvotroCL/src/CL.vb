@@ -160,6 +160,11 @@ Public Class CL_cmbVatList
             tblData = .ReturnDataTable
 
         End With
+        DataSet(tblData)
+    End Sub
+
+    ''' <summary>Binds a table the caller already holds (e.g. a filtered copy of the shared list); refresh reloads through the procedure.</summary>
+    Public Sub DataSet(tblData As DataTable)
         If ComboX Is Nothing Then
             With Combo
                 .ComboID = "VatID"
@@ -377,6 +382,11 @@ Public Class CL_cmbStoreList
             .SqlParaAdd("@Where", JS_IsNull(Where, ""))
             tblData = .ReturnDataTable
         End With
+        DataSet(tblData)
+    End Sub
+
+    ''' <summary>Binds a table the caller already holds (e.g. a filtered copy of the shared list); refresh reloads through the procedure.</summary>
+    Public Sub DataSet(tblData As DataTable)
         If ComboX Is Nothing Then
 
             With Combo

@@ -33,6 +33,11 @@ Public Class CL_cmbForgList
 
 			dtb = .ReturnDataTable
 		End With
+		DataSet(dtb)
+	End Sub
+
+	''' <summary>Binds a table the caller already holds (e.g. a filtered copy of the shared list); refresh reloads through the procedure.</summary>
+	Public Sub DataSet(dtb As DataTable)
 		
 		If ComboX Is Nothing Then
 			With Combo

@@ -39,6 +39,11 @@ Public Class CL_cmbItemUM
             .SqlParaAdd("@Where", JS_IsNull(Where, ""))
             dt = .ReturnDataTable
         End With
+        DataSet(dt)
+    End Sub
+
+    ''' <summary>Binds a table the caller already holds (e.g. a filtered copy of the shared list); refresh reloads through the procedure.</summary>
+    Public Sub DataSet(dt As DataTable)
 
         If ComboX Is Nothing Then
             With Combo

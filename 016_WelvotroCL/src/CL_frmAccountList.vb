@@ -101,7 +101,7 @@ Public Class CL_frmAccountList
     Private Sub LoadCombo()
         LoadParent()
 
-        Dim BranchList As New AD.AD_cmbBranchList
+        Dim BranchList As New AD_cmbBranchList
         Dim BankAcno As CL_cmbBankAcno
         Dim ForgList As CL_cmbForgList
         Dim SystemList As CL.AP_cmbSystemList

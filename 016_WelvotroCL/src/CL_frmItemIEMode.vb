@@ -19,7 +19,7 @@ Public Class CL_frmItemIEMode
             .DataLoad()
         End With
 
-        With New AD.AD_cmbTransList
+        With New AD_cmbTransList
             .Combo = cmbTransID
             ' Only transactions marked as inventory can be chosen.
             .Where = " WHERE (IsInventory=1)"

@@ -7,7 +7,7 @@ Public Class CL_frmObjectDepart
 
     Private Sub ComboLoad()
         'Tải combo Đơn vị
-        Dim cmbBranchID As New AD.AD_cmbBranchList
+        Dim cmbBranchID As New AD_cmbBranchList
         With cmbBranchID
             .MenuID = MenuAllow.MenuID
             .Combo = Me.cmbBranchID

@@ -16,7 +16,7 @@ Public Class CL_frmStoreList
         End With
     End Sub
     Private Sub LoadCombo()
-        With New AD.AD_cmbBranchList
+        With New AD_cmbBranchList
             .MenuID = MenuAllow.MenuID
             .Combo = cmbBranchID
             .Where = ""

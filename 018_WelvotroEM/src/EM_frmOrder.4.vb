@@ -275,7 +275,7 @@ Partial Public Class EM_frmOrder
     '
     '-------------------------------------------------------------------------------------------------------------
     Private Sub btnWork_Click(sender As Object, e As EventArgs) Handles btnWork.Click
-        If Not BefSave() Then Exit Sub
+        If Not BefSave(1) Then Exit Sub
         ' Outer-click closing is turned off while the work runs and turned back on afterwards.
         flpTools.Options.CloseOnOuterClick = False
         ' Any error jumps to L0, so the wait form still closes and outer-click closing is

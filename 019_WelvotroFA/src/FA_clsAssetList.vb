@@ -81,7 +81,7 @@ Public Class FA_clsAssetList
             .Item("AssetID") = ""
             .Item("AssetName1") = ""
             .Item("AssetName2") = ""
-            .Item("DepDate") = JS_CurrentDate()
+            .Item("DepDate") = JS_CurrentDate
             .Item("FaMax") = 0
             .Item("FaAcctID") = ""
             .Item("DepAcctID") = ""
@@ -103,7 +103,7 @@ Public Class FA_clsAssetList
             ' A copy keeps the asset details but gets a blank key, today's DepDate and an unlocked
             ' state.
             .Item("CardID") = ""
-            .Item("DepDate") = JS_CurrentDate()
+            .Item("DepDate") = JS_CurrentDate
             .Item("iLocked") = 0
         End With
         ListBind.MoveLast()

@@ -46,8 +46,8 @@ Public Class FA_clsAssetMove
             ' shown before the user fills it in.
             .Item("RowID") = ""
             .Item("CardID") = CardID
-            .Item("MoveDate1") = JS_CurrentDate()
-            .Item("MoveDate2") = JS_CurrentDate()
+            .Item("MoveDate1") = JS_CurrentDate
+            .Item("MoveDate2") = JS_CurrentDate
             .Item("BranchID") = ""
             .Item("DepartID") = ""
             .Item("ExpAcctID") = ""

@@ -97,7 +97,7 @@ Public Class FA_frmAdjust
     End Sub
 
     Private Sub ComboLoad()
-        Dim Obj1 As New AD_cmbBranchList
+        Dim Obj1 As New CL.AD_cmbBranchList
 
         With Obj1
             .MenuID = MenuAllow.MenuID

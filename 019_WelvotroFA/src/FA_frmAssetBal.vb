@@ -62,7 +62,7 @@ Public Class FA_frmAssetBal
     End Sub
 
     Private Sub ComboLoad()
-        Dim _BranchID As New AD.AD_cmbBranchList
+        Dim _BranchID As New CL.AD_cmbBranchList
         Dim _ObjectID = New CL.CL_cmbObjectList
         Dim _cmb1 = New CL.AP_cmbSystemList
         Dim _cmb2 = New CL.AP_cmbSystemList

@@ -41,14 +41,14 @@ Public Class FA_frmAssetPause
     End Sub
 
     Private Sub LoadCombo()
-        With New Welvotro.AD.AD_cmbPeriodList
+        With New Welvotro.CL.AD_cmbPeriodList
             .Combo = cmbPeriodID1
             .iRange = 0 'Radio là Giá trị Static
             .iPeriodic = 1 'ApParam4 = 1 là dạng 10/2015
             .DataLoad()
         End With
 
-        With New Welvotro.AD.AD_cmbPeriodList
+        With New Welvotro.CL.AD_cmbPeriodList
             .Combo = cmbPeriodID2
             .iRange = 0 'Radio là Giá trị Static
             .iPeriodic = 1 'ApParam4 = 1 là dạng 10/2015

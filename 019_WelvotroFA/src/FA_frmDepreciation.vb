@@ -8,6 +8,7 @@ Imports Welvotro.AP
 
 Public Class FA_frmDepreciation
 
+  Public Property BranchID As String = ""
   Public Property PeriodID As String = ""
   Public Property iData As Byte
 
@@ -55,6 +56,7 @@ Public Class FA_frmDepreciation
     If Not PeriodID.Equals("") Then
       cmbPeriodID.Text = PeriodID
       cmbiData.Text = iData
+      If Not BranchID.Equals("") Then cmbBranchID.Text = BranchID
     End If
   End Sub
 

@@ -3,9 +3,6 @@ Imports Welvotro.Libs
 Imports DevExpress.XtraGrid.Views.Grid
 
 Partial Public Class FA_frmLiquidation
-    Private Property List As FA_clsLiquidation
-    Private Property Dev As Welvotro.AP.GA_clsEntryDev
-    Private Property Calc As FS_Calc
 
     Private Sub GridList()
         Dim Layout As New JS_GridLayout

@@ -271,9 +271,6 @@ NextMove:
         Next
     End Sub
 
-    Private Property FlyoutPanel As FlyoutPanel
-
-    Private Property EntryBar As AP_EntryBar
     Private Sub CustomButtonClick(sender As Object, e As BaseButtonEventArgs) Handles JS_GroupControl1.CustomButtonClick
         If iStatus = 1 Then
             Select Case e.Button.Properties.Tag

@@ -6,6 +6,9 @@ Public Class FA_frmPreCostCalc
     ''' <summary>Mã kỳ kế toán chọn được</summary>
     Public Property PeriodID As String = ""
 
+    ''' <summary>Chi nhánh do màn hình gọi truyền vào (rỗng: giữ chi nhánh mặc định)</summary>
+    Public Property BranchID As String = ""
+
     ''' <summary>Lớp dữ liệu của khối Người dùng</summary>
     Public Property iData As Byte
 
@@ -33,7 +36,7 @@ Public Class FA_frmPreCostCalc
     ''' Nạp dữ liêu cho các ComboBox trên giao diện nhập liệu
     ''' </summary>
     Private Sub ComboLoad()
-        Dim v_cmbBranch As AD.AD_cmbBranchList = New AD.AD_cmbBranchList
+        Dim v_cmbBranch As CL.AD_cmbBranchList = New CL.AD_cmbBranchList
         With v_cmbBranch
             .MenuID = MenuAllow.MenuID
             .Combo = cmbBranchID
@@ -43,7 +46,7 @@ Public Class FA_frmPreCostCalc
             .DataLoad()
         End With
 
-        Dim v_cmbPeriod As AD.AD_cmbPeriodList = New AD.AD_cmbPeriodList
+        Dim v_cmbPeriod As CL.AD_cmbPeriodList = New CL.AD_cmbPeriodList
         With v_cmbPeriod
             .Combo = cmbPeriodID
             .iRange = IIf(JS_Common.JS_IsWelvotro, 0, 1)
@@ -325,6 +328,7 @@ Public Class FA_frmPreCostCalc
         '..Xét giá trị mặc định
         cmbPeriodID.Text = PeriodID
         cmbiData.Text = iData
+        If Not BranchID.Equals("") Then cmbBranchID.Text = BranchID
     End Sub
 
     Private Sub cmbPeriodID_TextChanged(sender As Object, e As EventArgs) Handles cmbPeriodID.TextChanged

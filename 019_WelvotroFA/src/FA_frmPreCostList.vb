@@ -32,7 +32,7 @@ Public Class FA_frmPreCostList
         End With
         Dim cboPeriod As Libs.JS_ComboX
         cboPeriod = TryCast(dgvList.Columns("PeriodID").ColumnEdit, Libs.JS_ComboX)
-        With New AD.AD_cmbPeriodList
+        With New CL.AD_cmbPeriodList
             .ComboX = cboPeriod
             .iRange = 0
             .iPeriodic = 1
@@ -113,7 +113,7 @@ Public Class FA_frmPreCostList
 #Region "Form Events"
     Private Sub Me_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         AP_PeriodDate1.DataLoad()
-        With New AD.AD_cmbBranchList
+        With New CL.AD_cmbBranchList
             .MenuID = MenuAllow.MenuID
             .Combo = cmbBranchID
             .IsAllow = True

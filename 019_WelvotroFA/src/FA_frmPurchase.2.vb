@@ -7,9 +7,9 @@ Imports Welvotro.Libs
 Partial Public Class FA_frmPurchase
     Inherits Welvotro.Libs.JS_Form
 
-    Private Property List() As FA_clsPurchase
-    Private Property Dev() As GA_clsEntryDev
-    Private Property Calc() As FN_Calc
+    Private Property List() As New FA_clsPurchase
+    Private Property Dev() As New GA_clsEntryDev
+    Private Property Calc() As New FN_Calc
     '----------------------------------------------------------
     '   Local sub
     '===========================================================

@@ -7,7 +7,6 @@ Imports Welvotro.CL
 Partial Public Class FA_frmPurchase
     Inherits Libs.JS_Form
 
-    Private WithEvents List As FA_clsPurchase
 
     Private Sub ComboLoad()
         'Branch

@@ -14,8 +14,8 @@ Imports DevExpress.XtraPrinting
 Partial Public Class FA_frmPurchase
 	Inherits JS_Form
 
-	Private WithEvents FlyoutPanel As DevExpress.Utils.FlyoutPanel
-	Private WithEvents EntryBar As AP_EntryBar
+	Private WithEvents FlyoutPanel As New DevExpress.Utils.FlyoutPanel
+	Private WithEvents EntryBar As New AP_EntryBar
 
 #Region " Grid Events "
 	Private Sub dgvDetail_CellValueChanged(ByVal sender As Object, ByVal e As DevExpress.XtraGrid.Views.Base.CellValueChangedEventArgs) Handles dgvDetail.CellValueChanged

@@ -8,7 +8,6 @@ Imports Welvotro.AP
 Partial Public Class FA_frmPurchase
     Inherits JS_Form
 
-    Private Calc As FN_Calc
 
 #Region " FlyoutPanel/FlyoutDialog/EntryBar "
     Private Sub EntryBarLoad()

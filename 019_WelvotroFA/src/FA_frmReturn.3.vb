@@ -7,9 +7,6 @@ Imports Welvotro.EV
 Partial Public Class FA_frmReturn
     Inherits Welvotro.Libs.JS_Form
 
-    Private Property List As FA_clsPurchase
-    Private Property Dev As AP.GA_clsEntryDev
-    Private Property Calc As FN_Calc
 
     ''' <summary>
     ''' The grid layout is stored and loaded by menu ID.

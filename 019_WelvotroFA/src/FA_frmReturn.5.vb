@@ -17,8 +17,6 @@ Partial Public Class FA_frmReturn
 
 #Region " Private Property "
 
-    Private WithEvents FlyoutPanel As FlyoutPanel
-    Private WithEvents EntryBar As AP_EntryBar
 
 #End Region
 

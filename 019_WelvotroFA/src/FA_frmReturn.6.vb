@@ -4,20 +4,6 @@ Imports Welvotro.Libs
 Partial Public Class FA_frmReturn
     Inherits Welvotro.Libs.JS_Form
 
-    Friend WithEvents tabList As DevExpress.XtraTab.XtraTabControl
-    Friend WithEvents cmbiClosed As Libs.JS_Combo
-    Friend WithEvents cmbiApp As Libs.JS_Combo
-    Friend WithEvents dgcDetail As Libs.JS_GridControl
-    Friend WithEvents flpTools As DevExpress.Utils.FlyoutPanel
-    Friend WithEvents btnExcel As Libs.JS_Button
-    Friend WithEvents nudOrglRate As Libs.JS_CalcEdit
-    Friend WithEvents cmbOrglID As Libs.JS_Combo
-
-    Private WithEvents List As FA_clsPurchase
-    Private WithEvents Calc As FN_Calc
-    Private WithEvents FlyoutPanel As DevExpress.Utils.FlyoutPanel
-    Private WithEvents EntryBar As AP_EntryBar
-
 #Region "Procedure/Function for EntryBar"
 
     Private Sub EntryBarLoad()

@@ -90,20 +90,6 @@ Partial Public Class FA_frmReturn
 #Region " Custom variables for Class "
 
     '[Prop.Class]
-    Private WithEvents _List As FA_clsPurchase
-    ''' <summary>
-    ''' The AP qualifier resolves to Welvotro.AP because this file sits inside the Welvotro
-    ''' namespace. Names imported from Welvotro.AP, such as AP_EntryBar, also resolve without it.
-    ''' </summary>
-    Private WithEvents _Dev As AP.GA_clsEntryDev
-    Private WithEvents _Calc As FN_Calc
-  
-    ''' <summary>
-    ''' This field is separate from the designer's flpTools field, so the two names can point to
-    ''' different panels. Handlers written against one do not fire for events on the other.
-    ''' </summary>
-    Private WithEvents _FlyoutPanel As DevExpress.Utils.FlyoutPanel
-    Private WithEvents _EntryBar As AP_EntryBar
 
 
 #End Region

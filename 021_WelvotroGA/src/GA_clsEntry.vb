@@ -25,6 +25,11 @@ Public Class GA_clsEntry
     Property DetailData As New DataTable
     
     Property Trans As Libs.JS_clsTrans
+    ''' <summary>
+    ''' The number pattern of an automatic number (set by the closing screens before ListSave); the
+    ''' save procedure gives an empty DocumentID the next number on it.
+    ''' </summary>
+    Property Code As AD_clsTransCode = New AD_clsTransCode
 
     Sub New()
         IsLoading = False
@@ -151,13 +156,14 @@ Public Class GA_clsEntry
             .SqlParaAdd("@CreatorID", JS_LoginID)
             .SqlParaAdd("@iSave", iSave)
             .SqlParaAdd("@SessionID", SessionID)
+            .SqlParaAdd("@FixedID", Code.FixedID) : .SqlParaAdd("@LenNo", Code.LenNo) : .SqlParaAdd("@IsFront", Code.IsFront)
             mtb = .ReturnDataTable
         End With
         ' No returned row means the save is reported as failed and MRowID stays unchanged.
         If mtb.Rows.Count > 0 Then
             ' Stores the server key so that later edits, deletes and loads address the saved
             ' voucher.
-            mrow.Item("MRowID") = mtb.Rows(0).Item("MRowID")
+            mrow.Item("MRowID") = mtb.Rows(0).Item("MRowID") : mrow.Item("DocumentID") = mtb.Rows(0).Item("DocumentID")
             ListRead()
             Return mtb.Rows(0).Item("IsReturn")
         Else

@@ -11,6 +11,8 @@ Public Class GA_frmChecking
     Private Property DataBind As New BindingSource
     Private Property DataDetail As New DataTable
     Private Property ParaFR As New JS_ParaFR
+    Public Property BranchID As String = ""
+    Public Property PeriodID As String = ""
 
 #Region "1. Load"
     Private Sub Me_Load(sender As Object, e As EventArgs) Handles Me.Load
@@ -18,6 +20,8 @@ Public Class GA_frmChecking
             .DataLoad()
             .Date1 = Today
             .Date2 = Today
+            ' The ending-period flow passes its period: the check then covers that period's dates.
+            If PeriodID <> "" Then .PeriodID = PeriodID
         End With
 
         btnOK.Enabled = MenuAllow.IsAdd

@@ -7,9 +7,6 @@ Imports DevExpress.XtraBars.Docking
 Partial Public Class GA_frmEntry
     Inherits JS_Form
 
-    Private Property List As GA_clsEntry
-    Private Property Dev As GA_clsEntryDev
-    Private Property Calc As GJ_Calc
 
 #Region "Private Sub/Function"
     Private Sub GridList()

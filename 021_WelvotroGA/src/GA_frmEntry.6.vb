@@ -24,8 +24,6 @@ Imports DevExpress.XtraGrid.Columns
 
 Partial Public Class GA_frmEntry : Inherits JS_Form
 #Region "Declare"
-    Private Property List As GA_clsEntry
-    Private Property Dev As Welvotro.AP.GA_clsEntryDev
 
 #End Region
 

@@ -30,7 +30,7 @@ Public Class GA_frmEntryHRM
         Me.DialogResult = Windows.Forms.DialogResult.OK
     End Sub
     Private Sub Me_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        With New AD_cmbPeriodList
+        With New CL.AD_cmbPeriodList
             .Combo = cmbPeriodID
             .iRange = 1
             .iPeriodic = 1

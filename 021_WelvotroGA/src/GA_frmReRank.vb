@@ -44,7 +44,7 @@ Public Class GA_frmReRank
 
     Private Sub ComboLoad()
         '--------------------------
-        With New AD_cmbBranchList()
+        With New CL.AD_cmbBranchList()
             .MenuID = MenuAllow.MenuID
             .Combo = cmbBranchID
             .IsAllow = True
@@ -54,7 +54,7 @@ Public Class GA_frmReRank
         End With
 
         '--------------------------
-        With New AD_cmbPeriodList
+        With New CL.AD_cmbPeriodList
             .Combo = cmbPeriodID
             .iRange = IIf(JS_IsWelvotro, 0, 1)
             .iPeriodic = 1
@@ -68,7 +68,7 @@ Public Class GA_frmReRank
         End With
 
         '--------------------------
-        With New AD_cmbTransList
+        With New CL.AD_cmbTransList
             .Combo = cmbTransID
             .Where = " WHERE (IsJournal=1)"
             .DataLoad()

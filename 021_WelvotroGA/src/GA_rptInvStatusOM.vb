@@ -148,7 +148,7 @@ Public Class GA_rptInvStatusOM
                     .PivotTitle = Me.Text
                     ' This form's name has no "_frm", so "GA_rptInvStatusOM" passes through
                     ' unchanged as the pivot file name.
-                    .PivotFile = Replace(Me.Name, "_frm", "_rpt")
+                    .PivotFile = Strings.Replace(Me.Name, "_frm", "_rpt")
                     .Date1 = ParaFR.Date1
                     .Date2 = ParaFR.Date2
                     ' The pivot reads the work table the procedure fills for this output name, so

@@ -44,7 +44,7 @@ Public Class HS_frmAllowance
         End With
     End Sub
     Private Sub ComboLoad()
-        Dim cmbBranchList As New AD_cmbBranchList
+        Dim cmbBranchList As New CL.AD_cmbBranchList
         With cmbBranchList
             .MenuID = MenuAllow.MenuID
             .Combo = cmbBranchID
@@ -53,7 +53,7 @@ Public Class HS_frmAllowance
             .Where = " WHERE (IsLocked=0)"
             .DataLoad()
         End With
-        Dim cmbPeriodList As New AD_cmbPeriodList
+        Dim cmbPeriodList As New CL.AD_cmbPeriodList
         With cmbPeriodList
             .Combo = cmbPeriodID
             .iRange = 0

@@ -46,7 +46,7 @@ Public Class HS_frmBonusYear
             .DataLoad()
         End With
 
-        Dim _Branch As New AD.AD_cmbBranchList
+        Dim _Branch As New CL.AD_cmbBranchList
         With _Branch
             .MenuID = MenuAllow.MenuID
             .Combo = cmbBranchID
@@ -56,7 +56,7 @@ Public Class HS_frmBonusYear
             .DataLoad()
         End With
 
-        Dim _Period As New AD.AD_cmbPeriodList
+        Dim _Period As New CL.AD_cmbPeriodList
         With _Period
             .Combo = cmbYearID
             .iRange = 0

@@ -44,8 +44,8 @@ Public Class HS_frmBonusYear_Calc
             .Listed.ListID = "ADD"
             .Listed.FilterID = "ADD"
         End With
-        Dim mPeriodic As AD.AD_cmbPeriodList
-        mPeriodic = New AD.AD_cmbPeriodList
+        Dim mPeriodic As CL.AD_cmbPeriodList
+        mPeriodic = New CL.AD_cmbPeriodList
         With mPeriodic
             .Combo = cmbYearID
             .iRange = 0

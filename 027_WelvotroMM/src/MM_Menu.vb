@@ -53,11 +53,11 @@ Public Module MM_Menu
                 _frm.Text &= ": Tổng hợp"
             Case "MM43"
                 _frm = New MM_rptMaterialX
-                _frm.Name = _frm.Name = "MM_rptMaterialX1"
+                _frm.Name = "MM_rptMaterialX1"
                 _frm.Text &= ": Chi tiết"
             Case "MM44"
                 _frm = New MM_rptMaterialX
-                _frm.Name = "MM_rptMaterialX1"
+                _frm.Name = "MM_rptMaterialX2"
                 _frm.Text &= ": Tổng hợp"
             Case "MM45"
                 _frm = New MM_rptMaterialU

@@ -1,6 +1,6 @@
 Imports System.Data.SqlClient
 Imports Welvotro.Libs
-Imports SV = Welvotro.SS
+Imports SV = Welvotro
 Imports Welvotro.Svr
 
 ''' <summary>

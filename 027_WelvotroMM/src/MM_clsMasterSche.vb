@@ -95,7 +95,7 @@ Public Class MM_clsMasterSche
         Dim r As DataRow
         If ScheBind.Position < 0 Then
             r = ScheData.NewRow
-            SV.Libs.JS_FixNull(r)
+            Libs.JS_FixNull(r)
         Else
             r = ScheData.Rows(ScheBind.Position)
             ' AcceptChanges removes a deleted row, and the lookup repeats on whichever row then

@@ -17,6 +17,7 @@ Public Class MM_clsMaterial
     Public Property SessionID As String
     Public Property iSave As Byte
     Public Property Trans As JS_clsTrans
+    Public Property Code As AP.AD_clsTransCode = New AP.AD_clsTransCode
     Public Property ListData As DataTable
     Public Property ListBind As BindingSource
     Public Property ItemData As DataTable
@@ -231,6 +232,7 @@ Public Class MM_clsMaterial
             .SqlParaAdd("@CreatorID", JS_LoginID)
             .SqlParaAdd("@iSave", iSave)
             .SqlParaAdd("@SessionID", SessionID)
+            .SqlParaAdd("@FixedID", Code.FixedID) : .SqlParaAdd("@LenNo", Code.LenNo) : .SqlParaAdd("@IsFront", Code.IsFront) : .SqlParaAdd("@IsAutoID", Trans.IsAuto)
 
             tbl = .ReturnDataTable
         End With
@@ -564,7 +566,7 @@ Public Class MM_clsMaterial
         End With
     End Function
 
-    Public Sub ItemCM_Get()
+    Public Function ItemCM_Get() As DataRow
         Dim r As DataRow = ListPosition()
         With JS_SVR
             .SqlCmdType = CommandType.StoredProcedure
@@ -582,9 +584,12 @@ Public Class MM_clsMaterial
 
         End With
         JS_Data.JS_FixNull(ItemData)
-    End Sub
+        ' The last line after the merge gives the order and request numbers; Nothing when there are no lines.
+        If ItemData.Rows.Count > 0 Then Return ItemData.Rows(ItemData.Rows.Count - 1)
+        Return Nothing
+    End Function
 
-    Public Sub ItemMO_Get()
+    Public Function ItemMO_Get() As DataRow
         Dim r As DataRow = ListPosition()
         With JS_SVR
             .SqlCmdType = CommandType.StoredProcedure
@@ -602,9 +607,12 @@ Public Class MM_clsMaterial
 
             JS_Data.JS_FixNull(ItemData)
         End With
-    End Sub
-    Public Function ItemIS_Get() As String
-        Dim MOID As String = ""
+        ' The last line after the merge gives the order and request numbers; Nothing when there are no lines.
+        If ItemData.Rows.Count > 0 Then Return ItemData.Rows(ItemData.Rows.Count - 1)
+        Return Nothing
+    End Function
+    Public Function ItemIS_Get() As DataRow
+        Dim MOID As DataRow = Nothing
 
         Dim r As DataRow = ListPosition()
         With JS_SVR
@@ -621,13 +629,13 @@ Public Class MM_clsMaterial
             ItemBind.DataSource = ItemData
 
         End With
-        ' Returns the MOID of the last line after the merge, or "" when there are no lines.
-        If ItemData.Rows.Count > 0 Then MOID = ItemData.Rows(ItemData.Rows.Count - 1)("MOID")
+        ' Returns the last line after the merge (its MOID and RSID), or Nothing when there are no lines.
+        If ItemData.Rows.Count > 0 Then MOID = ItemData.Rows(ItemData.Rows.Count - 1)
         JS_Data.JS_FixNull(ItemData)
         Return MOID
     End Function
-    Public Function ItemIR_Get() As String
-        Dim MOID As String = ""
+    Public Function ItemIR_Get() As DataRow
+        Dim MOID As DataRow = Nothing
 
         Dim r As DataRow = ListPosition()
         With JS_SVR
@@ -645,9 +653,52 @@ Public Class MM_clsMaterial
 
         End With
         JS_Data.JS_FixNull(ItemData)
-        If ItemData.Rows.Count > 0 Then MOID = ItemData.Rows(ItemData.Rows.Count - 1)("MOID")
+        If ItemData.Rows.Count > 0 Then MOID = ItemData.Rows(ItemData.Rows.Count - 1)
         Return MOID
     End Function
+    Public Function ItemESS_Get() As DataRow
+        Return ItemSS_Get("MM_spMaterialME_GSS")
+    End Function
+    Public Function ItemISS_Get() As DataRow
+        Return ItemSS_Get("MM_spMaterialMI_GSS")
+    End Function
+    ''' <summary>
+    ''' Lines of the scan session (SessionID of the scan dialog) merged into ItemData; returns the last line, or Nothing.
+    ''' </summary>
+    Private Function ItemSS_Get(ByVal _SqlText As String) As DataRow
+        With JS_SVR
+            .SqlCmdType = CommandType.StoredProcedure
+            .SqlText = _SqlText
+            .SqlParaClear()
+            .SqlParaAdd("@SessionID", SessionID)
+            .SqlParaAdd("@TransIV", Trans.TransID)
+            Dim tb As DataTable = .ReturnDataTable
+            ItemData.Merge(tb, True, MissingSchemaAction.Ignore)
+            ItemBind.DataSource = ItemData
+        End With
+        JS_Data.JS_FixNull(ItemData)
+        If ItemData.Rows.Count > 0 Then Return ItemData.Rows(ItemData.Rows.Count - 1)
+        Return Nothing
+    End Function
+    ''' <summary>
+    ''' Leftover material of the orders picked in MM_frmMaterialCLR (same SessionID) into ItemData.
+    ''' </summary>
+    Public Sub ItemCLR_Get()
+        Dim r As DataRow = ListPosition()
+        With JS_SVR
+            .SqlCmdType = CommandType.StoredProcedure
+            If ({"ME", "OE"}.Contains(Trans.TransID)) Then .SqlText = "MM_spMaterialME_CLR" Else .SqlText = "MM_spMaterialMI_CLR"
+            .SqlParaClear()
+            .SqlParaAdd("@SessionID", SessionID)
+            .SqlParaAdd("@TransIV", Trans.TransID)
+            .SqlParaAdd("@MRowID", r("MRowID"))
+            .SqlParaAdd("@IsLoad", 1)
+            Dim tb As DataTable = .ReturnDataTable
+            ItemData.Merge(tb, True, MissingSchemaAction.Ignore)
+            ItemBind.DataSource = ItemData
+        End With
+        JS_Data.JS_FixNull(ItemData)
+    End Sub
     Public Sub ItemMF_Get()
         Dim r As DataRow = ListPosition()
         With JS_SVR

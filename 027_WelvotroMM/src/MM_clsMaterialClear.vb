@@ -205,7 +205,7 @@ Public Class MM_clsMaterialClear
     ''' errors, and False when no errors are listed.
     ''' </summary>
     Public Function ItemErrors() As Boolean
-        Dim ls As DataTable = Func.AP_DataErr(SessionID, "IE", BranchID, DocumentDate)
+        Dim ls As DataTable = AP.Func.AP_DataErr(SessionID, "IE", BranchID, DocumentDate)
         If ls.Rows.Count <= 0 Then
             Return False
         Else

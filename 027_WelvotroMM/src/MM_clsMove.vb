@@ -5,6 +5,7 @@ Public Class MM_clsMove
     Public Property SessionID As String
     Public Property iSave As Byte
     Public Property Trans As JS_clsTrans
+    Public Property Code As AP.AD_clsTransCode = New AP.AD_clsTransCode
 #End Region
 #Region "List"
     Public Property ListData As New DataTable
@@ -118,6 +119,7 @@ Public Class MM_clsMove
             .SqlParaAdd("@CreatorID", JS_LoginID)
             .SqlParaAdd("@iSave", iSave)
             .SqlParaAdd("@SessionID", SessionID)
+            .SqlParaAdd("@FixedID", Code.FixedID) : .SqlParaAdd("@LenNo", Code.LenNo) : .SqlParaAdd("@IsFront", Code.IsFront) : .SqlParaAdd("@IsAutoID", Trans.IsAuto)
             Data = .ReturnDataTable
         End With
         ' The server returns the MRowID it assigned; writing it back lets later item saves, prints

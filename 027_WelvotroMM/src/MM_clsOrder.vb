@@ -9,6 +9,7 @@ Public Class MM_clsOrder
     Public Property SessionID As String
     Public Property iSave As Byte
     Public Property Trans As JS_clsTrans
+    Public Property Code As AP.AD_clsTransCode = New AP.AD_clsTransCode
     Public Property ListData As DataTable
     Public Property ListBind As BindingSource
     Public Property ItemFData As DataTable
@@ -210,6 +211,7 @@ Public Class MM_clsOrder
             .SqlParaAdd("@CreatorID", JS_LoginID)
             .SqlParaAdd("@iSave", iSave)
             .SqlParaAdd("@SessionID", SessionID)
+            .SqlParaAdd("@FixedID", Code.FixedID) : .SqlParaAdd("@LenNo", Code.LenNo) : .SqlParaAdd("@IsFront", Code.IsFront) : .SqlParaAdd("@IsAutoID", Trans.IsAuto)
             ' Needs iSave and SessionID set on this object beforehand. Both are sent as they
             ' stand.
             _dt = .ReturnDataTable()
@@ -688,6 +690,32 @@ Public Class MM_clsOrder
         End If
     End Function
     '------------------------------------------------------------------------------------------------------------------------
+    Public Sub DevDateF(ByVal row As DataRow)
+        ' Stores the two dates of one line (by RowID) straight away, outside the document's save.
+        With JS_SVR
+            .SqlCmdType = CommandType.StoredProcedure
+            .SqlText = "MM_spOrderF_Date"
+            .SqlParaClear()
+            .SqlParaAdd("@RowID", row("RowID")) : .SqlParaAdd("@DateTime1", row("DateTime1")) : .SqlParaAdd("@DateTime2", row("DateTime2")) : .SqlParaAdd("@UserID", JS_LoginID)
+            .ExecNonTrans()
+        End With
+    End Sub
+    Public Function ItemFLimit() As Boolean
+        ' Any returned row is a line outside its quantity limits: the rows are shown and True stops the save.
+        Dim dtr As DataRow = ListPosition()
+        With JS_SVR
+            .SqlCmdType = CommandType.StoredProcedure
+            .SqlText = "MM_spOrderF_Limit"
+            .SqlParaClear() : .SqlParaAdd("@SessionID", SessionID) : .SqlParaAdd("@MRowID", dtr("MRowID"))
+            Dim dat = .ReturnDataTable
+            If dat IsNot Nothing AndAlso dat.Rows.Count > 0 Then
+                Dim frmS As New AP.AP_frmShowData
+                With frmS : .GridID = Trans.TransID & "LMT" : .Msg = "Một số mặt hàng ngoài giới hạn cho phép (Quá ít hoặc Quá nhiều)." & vbCrLf & "Anh/Chị vui lòng kiểm tra lại nhé." : .Data = dat : .ShowDialog() : End With
+                Return True
+            End If
+        End With
+        Return False
+    End Function
     Public Function ItemErrorsF() As Boolean
         Dim _RowCur As DataRow = ListPosition()
         ' The error source key is the transaction ID plus "F", for example "MOF" when TransID is

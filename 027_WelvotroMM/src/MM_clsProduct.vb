@@ -13,6 +13,7 @@ Public Class MM_clsProduct
     ''' </summary>
     Property iSave As Byte
     Property Trans As JS_clsTrans
+    Property Code As AP.AD_clsTransCode = New AP.AD_clsTransCode
     'List
     Property ListData As DataTable
     Property ListBind As BindingSource
@@ -295,6 +296,7 @@ Public Class MM_clsProduct
             JS_SVR.SqlParaAdd("@CreatorID", JS_LoginID)
             JS_SVR.SqlParaAdd("@iSave", iSave)
             JS_SVR.SqlParaAdd("@SessionID", SessionID)
+            JS_SVR.SqlParaAdd("@FixedID", Code.FixedID) : JS_SVR.SqlParaAdd("@LenNo", Code.LenNo) : JS_SVR.SqlParaAdd("@IsFront", Code.IsFront) : JS_SVR.SqlParaAdd("@IsAutoID", Trans.IsAuto)
 
             _dt = JS_SVR.ReturnDataTable
             If _dt.Rows.Count > 0 Then
@@ -667,6 +669,26 @@ Public Class MM_clsProduct
             If ItemFData.Rows.Count > 0 Then _MoID = ItemFData.Rows(ItemFData.Rows.Count - 1).Item("MOID")
         End With
 
+        Return _MoID
+    End Function
+    ''' <summary>
+    ''' Lay du lieu tu phien quet ma (SessionID cua hop quet)
+    ''' </summary>
+    Function ItemSS_Get() As String
+        Dim _MoID As String = ""
+        With JS_SVR
+            .SqlCmdType = CommandType.StoredProcedure
+            .SqlText = "MM_spProductF_GSS"
+            .SqlParaClear()
+            .SqlParaAdd("@SessionID", SessionID)
+            .SqlParaAdd("@TransIV", Trans.TransID)
+            Dim _dt As DataTable = .ReturnDataTable
+            ItemFData.Merge(_dt, True, MissingSchemaAction.Ignore)
+            JS_FixNull(ItemFData)
+            ItemFSplit()
+            IsChangeF = True
+            If ItemFData.Rows.Count > 0 Then _MoID = ItemFData.Rows(ItemFData.Rows.Count - 1).Item("MOID")
+        End With
         Return _MoID
     End Function
     Sub ItemOP_Get()

@@ -5,6 +5,7 @@ Public Class MM_clsRequire
     Public Property SessionID As String
     Public Property iSave As Byte
     Public Property Trans As JS_clsTrans
+    Public Property Code As AP.AD_clsTransCode = New AP.AD_clsTransCode
     Public Property ListData As DataTable
     Public Property ListBind As BindingSource
     Public Property ItemData As DataTable
@@ -188,6 +189,7 @@ Public Class MM_clsRequire
 
             .SqlParaAdd("@iSave", iSave)
             .SqlParaAdd("@SessionID", SessionID)
+            .SqlParaAdd("@FixedID", Code.FixedID) : .SqlParaAdd("@LenNo", Code.LenNo) : .SqlParaAdd("@IsFront", Code.IsFront) : .SqlParaAdd("@IsAutoID", Trans.IsAuto)
             lTable = .ReturnDataTable
         End With
         If lTable.Rows.Count > 0 Then
@@ -476,9 +478,35 @@ Public Class MM_clsRequire
         End If
         Return False
     End Function
+    Public Sub DevDate(ByVal row As DataRow)
+        ' Stores the two dates of one line (by RowID) straight away, outside the document's save.
+        With JS_SVR
+            .SqlCmdType = CommandType.StoredProcedure
+            .SqlText = "MM_spRequireItem_Date"
+            .SqlParaClear()
+            .SqlParaAdd("@RowID", row("RowID")) : .SqlParaAdd("@DateTime1", row("DateTime1")) : .SqlParaAdd("@DateTime2", row("DateTime2")) : .SqlParaAdd("@UserID", JS_LoginID)
+            .ExecNonTrans()
+        End With
+    End Sub
+    Public Function ItemLimit() As Boolean
+        ' Any returned row is a line outside its quantity limits: the rows are shown and True stops the save.
+        Dim dtr As DataRow = ListPosition()
+        With JS_SVR
+            .SqlCmdType = CommandType.StoredProcedure
+            .SqlText = "MM_spRequireItem_Limit"
+            .SqlParaClear() : .SqlParaAdd("@SessionID", SessionID) : .SqlParaAdd("@MRowID", dtr("MRowID"))
+            Dim dat = .ReturnDataTable
+            If dat IsNot Nothing AndAlso dat.Rows.Count > 0 Then
+                Dim frmS As New AP.AP_frmShowData
+                With frmS : .GridID = Trans.TransID & "LMT" : .Msg = "Một số mặt hàng ngoài giới hạn cho phép (Quá ít hoặc Quá nhiều)." & vbCrLf & "Anh/Chị vui lòng kiểm tra lại nhé." : .Data = dat : .ShowDialog() : End With
+                Return True
+            End If
+        End With
+        Return False
+    End Function
     Public Function ItemErrors() As Boolean
         Dim nRow As DataRow = ListPosition()
-        Dim lTable = Func.AP_DataErr(SessionID, Trans.TransID, nRow("BranchID"), CDate(nRow("RequireDate")))
+        Dim lTable = AP.Func.AP_DataErr(SessionID, Trans.TransID, nRow("BranchID"), CDate(nRow("RequireDate")))
         If lTable.Rows.Count <= 0 Then Return False
         Dim lRow As DataRow
         Dim i As Integer = -1

@@ -465,7 +465,7 @@ F1:
                     .EntryID = txtMasterID.Text
                 End With
 
-                Call Func.AP_ShowTaskPanel(Task)
+                Call AP.Func.AP_ShowTaskPanel(Task)
 
             Case Else
                 If FlyoutPanel.IsPopupOpen Then

@@ -29,7 +29,7 @@ Partial Public Class MM_frmMaster
         ' printed. Otherwise an empty iRowID is passed to ListPrint together with the grid's
         ' selection.
         If dgvList.GetSelectedRows.Count <= 1 OrElse tabList.SelectedTabPage.Name.Equals(pageDoc.Name) Then iRowID = txtMRowID.Text
-        List.SessionID = Func.ListPrt(MenuAllow.MenuID, dgvList, iRowID)
+        List.SessionID = AP.Func.ListPrt(MenuAllow.MenuID, dgvList, iRowID)
         List.ListPrint()
     End Sub
     Private Sub JS_ActionBar1_ClickSaveBef(ByVal sender As Object, ByVal e As System.EventArgs) Handles JS_ActionBar1.ClickSaveBef
@@ -173,8 +173,6 @@ Partial Public Class MM_frmMaster
 #End Region
 
 #Region "Entry Bar"
-    Private WithEvents FlyoutPanel As FlyoutPanel
-    Private WithEvents EntryBar As AP.AP_EntryBar
     Private Sub EntryBarLoad()
         With EntryBar
             .Name = "EntryBar"
@@ -235,7 +233,6 @@ Partial Public Class MM_frmMaster
             btnDel.Enabled = False
         End If
     End Sub
-    Private WithEvents List As MM_clsMaster, CalcR As AP.AP_QtyCalc
     Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdd.Click
         Dim MenuAllow As New JS_MenuAllow
         With MenuAllow

@@ -9,9 +9,6 @@ Partial Public Class MM_frmMaster : Inherits JS_Form
 
 #Region " ** Các khai báo ** "
 
-    Private WithEvents ucGantt As MM_ucMasterGantt
-    Private WithEvents CalcR As AP.AP_QtyCalc
-    Private WithEvents iColor As AP.AP_iColor
 
 #End Region
 
@@ -102,7 +99,7 @@ Partial Public Class MM_frmMaster : Inherits JS_Form
 #Region " ** Dữ liệu ** "
 
     Private Sub ComboLoad()
-        Dim C As New AD.AD_cmbBranchList
+        Dim C As New CL.AD_cmbBranchList
         With C
             .MenuID = MenuAllow.MenuID : .Combo = cmbBranchID
             ' Only unlocked branches allowed for this menu are offered.

@@ -13,11 +13,6 @@ Partial Public Class MM_frmNorm
 #Region "Var."
 #End Region
 
-    Private Property List As MM_clsNorm
-    Private Property DetailM As MM_clsNormM
-    Private Property DetailS As MM_clsNormS
-    Private Property DetailJ As MM_clsNormJ
-    Private Property Calc As IM_Calc
 
     Private Sub GridList()
         dgcList.Dock = DockStyle.Fill
@@ -159,6 +154,16 @@ Partial Public Class MM_frmNorm
         cldVerDate1.DataBindings.Add(New Binding("DateTime", List.TreeBind, "VerDate1", True))
 
         txtRemark.DataBindings.Add(New Binding("Text", List.TreeBind, "Remark", True))
+    End Sub
+
+    ''' <summary>
+    ''' Loads the versions of the current norm's product into the tree; the tree and the version
+    ''' fields follow List.TreeBind.
+    ''' </summary>
+    Private Sub TreeList()
+        List.TreeLoad(txtMRowID.Text, txtItemID.Text, txtColorID.Text, txtSizeID.Text, "")
+        TreeList1.KeyFieldName = "MRowID"
+        TreeList1.DataSource = List.TreeBind
     End Sub
 
     Private Sub DetailLoad(_MNMRowID As String)

@@ -11,8 +11,6 @@ Partial Public Class MM_frmOrder
     ''' These initializers run before the body of New, so the helpers already exist when
     ''' InitializeComponent runs.
     ''' </summary>
-    Private Property List As New MM_clsOrder
-    Private Property QtyCalc As New AP_QtyCalc
     Private Property iColor As New AP_iColor
     Private Property FlyoutPanel As New DevExpress.Utils.FlyoutPanel
     Private Property EntryBar As New AP_EntryBar

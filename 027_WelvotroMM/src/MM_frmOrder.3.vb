@@ -10,18 +10,15 @@ Imports DevExpress.Utils
 Partial Public Class MM_frmOrder
     Inherits Welvotro.Libs.JS_Form
 
-    Private Property List As MM_clsOrder
 
 #Region "——数量计算器"
 
     '数量计算器
-    Private Property QtyCalc As AP_QtyCalc
 
 #End Region
 
 #Region "数量ItemUID计算器"
 
-    Private Property iColor As AP_iColor
 
 
 #End Region

@@ -13,8 +13,8 @@ Partial Public Class MM_frmOrder
     ''' List holds the header, the F, S and M detail tables and their binding sources. Every binding
     ''' and grid on this form reads from it.
     ''' </summary>
-    Private WithEvents List As MM_clsOrder
-    Private WithEvents QtyCalc As Welvotro.AP.AP_QtyCalc
+    Private WithEvents List As New MM_clsOrder
+    Private WithEvents QtyCalc As New Welvotro.AP.AP_QtyCalc
 
     Private Sub FindBarLoad()
         Dim Find As New JS_Find

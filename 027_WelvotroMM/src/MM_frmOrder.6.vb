@@ -312,8 +312,6 @@ Err:
         dgvItemM.UpdateSummary()
     End Sub
 
-    Private WithEvents FlyoutPanel As FlyoutPanel
-
     Private Sub CustomButtonClick(sender As Object, e As BaseButtonEventArgs) Handles JS_GroupControl1.CustomButtonClick
         ' Task and entry panels need a saved order, so they work only in browse mode.
         If iStatus <> 1 Then Exit Sub
@@ -342,8 +340,6 @@ Err:
                 End If
         End Select
     End Sub
-
-    Private WithEvents EntryBar As AP_EntryBar
 
     ''' <summary>
     ''' The filter is switched off so it cannot hide the new row. iStatus is set to 2 before ListAdd

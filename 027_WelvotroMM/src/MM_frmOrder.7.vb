@@ -187,7 +187,7 @@ Partial Public Class MM_frmOrder
         End If
 
         flpTools.Options.CloseOnOuterClick = False
-        Func.AP_ShowItemBal(List.SessionID, MenuAllow.MenuID)
+        AP.Func.AP_ShowItemBal(List.SessionID, MenuAllow.MenuID)
         flpTools.Options.CloseOnOuterClick = True
     End Sub
 

@@ -14,9 +14,6 @@ Imports Welvotro.SVR
 Partial Public Class MM_frmProduct
     Inherits Libs.JS_Form
 
-    Private Property List As MM_clsProduct
-    Private Property Dev As GA_clsEntryDev
-    Private Property QtyCalc As AP_QtyCalc
 
 #Region " Cac su kien cua Form "
     Private Sub GridList()
@@ -88,7 +85,7 @@ Partial Public Class MM_frmProduct
     End Sub
     Private Sub ComboLoad()
         '.Combo(Master)   
-        Dim _BranchID As New AD.AD_cmbBranchList With {
+        Dim _BranchID As New CL.AD_cmbBranchList With {
             .MenuID = MenuAllow.MenuID,
             .Combo = cmbBranchID,
             .IsAllow = True,

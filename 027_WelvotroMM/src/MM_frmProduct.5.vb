@@ -242,7 +242,7 @@ L0:
                     .MRowID = txtMRowID.Text
                     .EntryID = txtDocumentID.Text
                 End With
-                Call Func.AP_ShowTaskPanel(Task)
+                Call AP.Func.AP_ShowTaskPanel(Task)
             Case Else
                 ' Any other button toggles the flyout. Each time it opens, the EntryBar is
                 ' reloaded for the current branch and row.
@@ -581,8 +581,6 @@ L0:
 #Region " ..:: Form Control Actions ::.. "
 
 #Region " ..:: Entry Bar ::.. "
-    Private Property FlyoutPanel As DevExpress.Utils.FlyoutPanel
-    Private Property EntryBar As AP_EntryBar
 
     Private Sub EntryBarLoad()
         'EntryBar

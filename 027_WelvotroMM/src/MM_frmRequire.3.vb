@@ -11,10 +11,8 @@ Imports Welvotro.Libs
 Partial Public Class MM_frmRequire
     Inherits Libs.JS_Form
 
-    Private List As MM_clsRequire
-    Private QtyCalc As AP_QtyCalc
-    Private WithEvents FlyoutPanel As FlyoutPanel
-    Private WithEvents EntryBar As AP_EntryBar
+    Private _FlyoutPanel As New FlyoutPanel
+    Private _EntryBar As New AP_EntryBar
     ''' <summary>
     ''' This pair keeps the flyout open while a button's dialog is shown, then restores
     ''' close-on-outer-click.

@@ -8,9 +8,9 @@ Imports DevExpress.XtraGrid
 Partial Public Class MM_frmRequire
     Inherits Welvotro.Libs.JS_Form
 
-    Private Property List As MM_clsRequire
-    Private Property QtyCalc As AP_QtyCalc
-    Private Property iColor As AP_iColor
+    Private Property List As New MM_clsRequire
+    Private Property QtyCalc As New AP_QtyCalc
+    Private Property iColor As New AP_iColor
 
 #Region "FORM"
     Private Sub GridList()

@@ -9,8 +9,6 @@ Partial Public Class MM_frmStatistic
 
 #Region "Variant"
 #Region "Class"
-    Private Property List As MM_clsStatistic
-    Private Property QtyCalc As MW_Calc
 #End Region
 #End Region
 
@@ -95,7 +93,7 @@ Partial Public Class MM_frmStatistic
 #Region "Combo"
     Private Sub ComboLoad()
 
-        With New AD.AD_cmbBranchList
+        With New CL.AD_cmbBranchList
             .MenuID = MenuAllow.MenuID
             .Combo = cmbBranchID
             .IsAllow = True

@@ -437,8 +437,6 @@ Partial Public Class MM_frmStatistic
     End Sub
 
     '/
-    Private Property FlyoutPanel As DevExpress.Utils.FlyoutPanel
-    Private Property EntryBar As AP.AP_EntryBar
 
     Private Sub EntryBarLoad()
         With Me.EntryBar

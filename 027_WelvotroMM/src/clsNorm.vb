@@ -46,7 +46,7 @@ Public Class MM_clsNorm
         ' Any row returned by the import is an error report. The imported norms are listed only
         ' when none come back.
         If _dt.Rows.Count > 0 Then
-            Func.AP_ShowImportErr(_dt)
+            AP.Func.AP_ShowImportErr(_dt)
         Else
             With JS_SVR
                 .SqlCmdType = CommandType.Text

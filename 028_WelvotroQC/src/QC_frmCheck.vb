@@ -92,7 +92,7 @@ Public Class QC_frmCheck
 #Region "Customer Control"
 
     Private Sub ComboLoad()
-        Dim cmbBranchList As New AD.AD_cmbBranchList
+        Dim cmbBranchList As New CL.AD_cmbBranchList
         With cmbBranchList
             .MenuID = MenuAllow.MenuID
             .Combo = cmbBranchID
@@ -138,7 +138,7 @@ Public Class QC_frmCheck
             .Where = " WHERE (IsLocked=0)"
             .DataLoad()
         End With
-        Dim cmbTransList As New AD.AD_cmbTransList
+        Dim cmbTransList As New CL.AD_cmbTransList
         With cmbTransList
             .Combo = cmbTransRS
             ' These types must match the cases in txtEntryID_ButtonClick. A type with no case

@@ -203,7 +203,7 @@ Public Class QC_frmStandard
     Private Sub Me_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
         ' Selects every tab page from last to first so each page has been shown once, and each tab
         ' control ends on its first page.
-        For Tab = tabList.TabPages.Count - 1 To 0 Step -1
+        For Tab As Integer = tabList.TabPages.Count - 1 To 0 Step -1
             tabList.SelectedTabPageIndex = Tab
             For tabCom = tabCommon.TabPages.Count - 1 To 0 Step -1
                 tabCommon.SelectedTabPageIndex = tabCom

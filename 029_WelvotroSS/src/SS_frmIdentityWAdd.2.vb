@@ -9,9 +9,6 @@ Imports Welvotro.Libs
 Partial Public Class SS_frmIdentityWAdd
     Inherits Libs.JS_Form
 
-    Private Property List As SS_clsIdentityList
-    Private Property Setup As SS_clsSetup
-    Private Property DlgResult As DialogResult
 
 
     ''' <summary>

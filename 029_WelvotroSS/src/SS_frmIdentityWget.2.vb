@@ -9,18 +9,10 @@ Imports DevExpress.Utils
 Partial Public Class SS_frmIdentityWget
     Inherits Welvotro.Libs.JS_Form
 
-    Public Property TransIV As String
-    Public Property BranchID As String
     Public Property ObjectID1 As String
     Public Property ObjectID2 As String
     Public Property StageID As String
-    Public Property SessionID As String
-    Public Property ScanCount As Integer
-    Private Property List As SS_clsIdentityList
-    Private Property Setup As SS_clsSetup
     Private Property Pack As SS_clsPackList
-    Private Property SelectedRow As DataRow
-    Private Property DlgResult As DialogResult
     Private Sub IniGrid()
         With Me.dgcItem
             .Dock = DockStyle.Fill
@@ -153,7 +145,7 @@ Partial Public Class SS_frmIdentityWget
                 ' Tags_Click handler.
                 .Name = "btn" & rdt("TagsName")
                 .Text = rdt("TagsName")
-                .Size = New Drawing.Size(50, 23)
+                .Size = New System.Drawing.Size(50, 23)
                 .DropDownArrowStyle = DevExpress.XtraEditors.DropDownArrowStyle.Hide
             End With
             With Me.flpKey

@@ -291,8 +291,8 @@ Public Class YP_rpt31Weave
 
         Select Case e.Column.Name
             Case "QtyUM1SS"
-                e.Appearance.BackColor = Drawing.Color.LightGoldenrodYellow
-                e.Appearance.BackColor2 = Drawing.Color.LightGoldenrodYellow
+                e.Appearance.BackColor = System.Drawing.Color.LightGoldenrodYellow
+                e.Appearance.BackColor2 = System.Drawing.Color.LightGoldenrodYellow
             Case Else
 
         End Select

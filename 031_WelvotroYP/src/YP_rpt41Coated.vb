@@ -62,7 +62,7 @@ Public Class YP_rpt41Coated
                 End If
             Case 3
                 'Pivot
-                Dim objPivot As New FR_clsPivot
+                Dim objPivot As New FR.FR_clsPivot
                 With objPivot
                     .MenuID = MenuAllow.MenuID
                     .PivotTitle = Me.Text

@@ -51,7 +51,7 @@ Public Class YS_frmColor
 
         ' The duplicate-code check runs only when both required fields pass.
         If bVal Then Return False
-        If List.ListExists Then
+        If List.ListExists("") Then
             JS_Common.JS_ErrorPro.SetIconAlignment(txtColorID, ErrorIconAlignment.MiddleLeft)
             JS_Common.JS_ErrorPro.SetError(txtColorID, "Mã màu bị trùng.")
             Return False

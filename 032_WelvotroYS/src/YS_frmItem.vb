@@ -73,7 +73,7 @@ Public Class YS_frmItem
         ' Or, not OrElse, so all three fields are validated and every failing one shows its error
         ' icon at once.
         If JS_ErrorValidate(txtItemID) Or JS_ErrorValidate(txtItemName1) Or JS_ErrorValidate(txtUMname) Then Return False
-        If List.ListExists() Then
+        If List.ListExists("") Then
             JS_ErrorPro.SetIconAlignment(txtItemID, ErrorIconAlignment.MiddleLeft)
             JS_ErrorPro.SetError(txtItemID, "Mã hàng bị trùng.")
             Return False

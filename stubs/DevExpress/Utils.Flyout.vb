@@ -21,6 +21,7 @@ Namespace DevExpress.Utils.Win
         BottomRightLeft = 12
     End Enum
     Public Enum PopupToolWindowAnimation
+        [Default] = 3
         None = 0
         Slide = 1
         Fade = 2

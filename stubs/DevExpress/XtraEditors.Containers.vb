@@ -700,5 +700,8 @@ Namespace DevExpress.XtraEditors.ButtonsPanelControl
             Me.Caption = caption : Me.IsLeft = isLeft : Me.ImageOptions = If(imageOptions, New ButtonImageOptions) : Me.Style = style : Me.ToolTip = toolTip
             Me.Width = width : Me.Enabled = enabled : Me.SuperTip = superTip : Me.Visible = visible : Me.Checked = checked : Me.UseCaption = useCaption : Me.Tag = tag : Me.GroupIndex = groupIndex
         End Sub
+        Public Sub New(caption As String, image As Image, imageIndex As Integer, imageLocation As ButtonPanel.ImageLocation, style As XtraBars.Docking2010.ButtonStyle, toolTip As String, useCaption As Boolean, visibleIndex As Integer, enabled As Boolean, superTip As SuperToolTip, visible As Boolean, checked As Boolean, toggle As Boolean, appearance As Object, tag As Object, groupIndex As Integer)
+            Me.New(caption, False, New ButtonImageOptions With {.Image = image}, style, toolTip, -1, enabled, superTip, visible, checked, True, tag, groupIndex)
+        End Sub
     End Class
 End Namespace

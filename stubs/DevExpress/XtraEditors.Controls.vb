@@ -33,6 +33,8 @@ Namespace DevExpress.XtraEditors.Controls
         Help = 23
         Gear = 24
         OpenText = 25
+        [Default] = 26
+        Auto = 27
     End Enum
     Public Enum TextEditStyles
         Standard = 0
@@ -140,6 +142,9 @@ Namespace DevExpress.XtraEditors.Controls
         End Sub
         Public Sub New(kind As ButtonPredefines, caption As String)
             Me.Kind = kind : Me.Caption = caption
+        End Sub
+        Public Sub New(kind As ButtonPredefines, caption As String, width As Integer, enabled As Boolean, visible As Boolean, isLeft As Boolean, toolTipAnchor As ToolTipAnchor)
+            Me.Kind = kind : Me.Caption = caption : Me.Width = width : Me.Enabled = enabled : Me.Visible = visible : Me.IsLeft = isLeft
         End Sub
         Public Sub New(kind As ButtonPredefines, caption As String, width As Integer, enabled As Boolean, visible As Boolean, isLeft As Boolean, imageLocation As ImageLocation, image As Image)
             Me.Kind = kind : Me.Caption = caption : Me.Width = width : Me.Enabled = enabled : Me.Visible = visible : Me.IsLeft = isLeft : Me.ImageLocation = imageLocation : Me.Image = image

@@ -102,6 +102,7 @@ Namespace DevExpress.XtraEditors
         Implements Utils.Win.IPopupControlEx
         Private _popup As PopupWindow
         Public Event QueryPopUp As CancelEventHandler
+        Public Event BeforePopup As EventHandler
         Public Event Popup As EventHandler
         Public Event QueryCloseUp As CancelEventHandler
         Public Event CloseUp As CloseUpEventHandler
@@ -136,6 +137,7 @@ Namespace DevExpress.XtraEditors
         Protected Sub ShowPopupCore(filter As String)
             If _popup IsNot Nothing OrElse Not Enabled Then Return
             If Properties.ReadOnly AndAlso Properties.AllowDropDownWhenReadOnly <> DefaultBoolean.True Then Return
+            RaiseEvent BeforePopup(Me, EventArgs.Empty)
             Dim c As New CancelEventArgs
             Properties.RaiseQueryPopUp(Me, c)
             RaiseEvent QueryPopUp(Me, c)
@@ -685,6 +687,11 @@ Namespace DevExpress.XtraEditors
             End Set
         End Property
         Public Overrides Sub ShowPopup()
+        End Sub
+        Public Event ValueChanged As EventHandler
+        Protected Overrides Sub OnEditValueChanged()
+            MyBase.OnEditValueChanged()
+            RaiseEvent ValueChanged(Me, EventArgs.Empty)
         End Sub
     End Class
 

@@ -30,11 +30,8 @@ Namespace DevExpress.XtraGrid.Columns
         Public Property AllowSort As DefaultBoolean = DefaultBoolean.Default
         Public Property AllowGroup As DefaultBoolean = DefaultBoolean.Default
         Public Property AllowMerge As DefaultBoolean = DefaultBoolean.Default
-        Public Property AllowMove As Boolean = True
-        Public Property AllowSize As Boolean = True
         Public Property FixedWidth As Boolean
         Public Property [ReadOnly] As Boolean
-        Public Property ShowInCustomizationForm As Boolean = True
         Public Property ShowCaption As Boolean = True
         Public Property TabStop As Boolean = True
     End Class
@@ -48,7 +45,6 @@ Namespace DevExpress.XtraGrid.Columns
     Partial Public Class OptionsColumnFilter
         Public Property AutoFilterCondition As AutoFilterCondition
         Public Property AllowFilter As Boolean = True
-        Public Property AllowAutoFilter As Boolean = True
     End Class
 
     Partial Public Class GridColumn
@@ -69,11 +65,9 @@ Namespace DevExpress.XtraGrid.Columns
         Public Property MinWidth As Integer = 20
         Public Property MaxWidth As Integer
         Public Property UnboundType As UnboundColumnType = UnboundColumnType.Bound
-        Public Property UnboundExpression As String = ""
         Public Property Fixed As FixedStyle
         Public Property FilterMode As ColumnFilterMode
         Public Property ColumnEdit As DevExpress.XtraEditors.Repository.RepositoryItem
-        Public Property CustomizationCaption As String = ""
         Public Property SortIndex As Integer = -1
         Public Property ShowButtonMode As DevExpress.XtraGrid.Views.Base.ShowButtonModeEnum
         Public Property ShowUnboundExpressionMenu As Boolean
@@ -82,7 +76,6 @@ Namespace DevExpress.XtraGrid.Columns
         Public ReadOnly Property OptionsFilter As New OptionsColumnFilter
         Public ReadOnly Property DisplayFormat As New FormatInfo
         Public ReadOnly Property AppearanceCell As New AppearanceObject
-        Public ReadOnly Property AppearanceHeader As New AppearanceObject
         Public ReadOnly Property Summary As New GridColumnSummaryItemCollection(Me)
 
         Public Property FieldName As String
@@ -197,19 +190,6 @@ Namespace DevExpress.XtraGrid.Columns
         Public ReadOnly Property View As DevExpress.XtraGrid.Views.Base.ColumnView
             Get
                 Return m_view
-            End Get
-        End Property
-
-        Public ReadOnly Property AbsoluteIndex As Integer
-            Get
-                If m_view Is Nothing Then Return -1
-                Return m_view.Columns.IndexOf(Me)
-            End Get
-        End Property
-
-        Public ReadOnly Property ColumnHandle As Integer
-            Get
-                Return AbsoluteIndex
             End Get
         End Property
 
@@ -403,10 +383,6 @@ Namespace DevExpress.XtraGrid.Columns
     End Class
 
     Partial Public Class TileViewColumn
-        Inherits GridColumn
-    End Class
-
-    Partial Public Class LayoutViewColumn
         Inherits GridColumn
     End Class
 

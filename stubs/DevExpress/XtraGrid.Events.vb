@@ -8,36 +8,18 @@ Imports DevExpress.XtraGrid.Columns
 Namespace DevExpress.XtraGrid.Views.Base
 
     Public Delegate Sub FocusedRowChangedEventHandler(sender As Object, e As FocusedRowChangedEventArgs)
-    Public Delegate Sub FocusedColumnChangedEventHandler(sender As Object, e As FocusedColumnChangedEventArgs)
     Public Delegate Sub CellValueChangedEventHandler(sender As Object, e As CellValueChangedEventArgs)
-    Public Delegate Sub ValidateRowEventHandler(sender As Object, e As ValidateRowEventArgs)
-    Public Delegate Sub InvalidRowExceptionEventHandler(sender As Object, e As InvalidRowExceptionEventArgs)
-    Public Delegate Sub RowObjectEventHandler(sender As Object, e As RowObjectEventArgs)
     Public Delegate Sub RowDeletedEventHandler(sender As Object, e As DevExpress.Data.RowDeletedEventArgs)
     Public Delegate Sub CustomColumnDataEventHandler(sender As Object, e As CustomColumnDataEventArgs)
-    Public Delegate Sub CustomColumnDisplayTextEventHandler(sender As Object, e As CustomColumnDisplayTextEventArgs)
     Public Delegate Sub RowCellCustomDrawEventHandler(sender As Object, e As RowCellCustomDrawEventArgs)
     Public Delegate Sub SelectionChangedEventHandler(sender As Object, e As DevExpress.Data.SelectionChangedEventArgs)
-    Public Delegate Sub CustomDrawEventHandler(sender As Object, e As CustomDrawEventArgs)
 
     Public Class FocusedRowChangedEventArgs
         Inherits EventArgs
-        Public Sub New(prevFocusedRowHandle As Integer, focusedRowHandle As Integer)
-            Me.PrevFocusedRowHandle = prevFocusedRowHandle
+        Public Sub New(focusedRowHandle As Integer)
             Me.FocusedRowHandle = focusedRowHandle
         End Sub
-        Public ReadOnly Property PrevFocusedRowHandle As Integer
         Public ReadOnly Property FocusedRowHandle As Integer
-    End Class
-
-    Public Class FocusedColumnChangedEventArgs
-        Inherits EventArgs
-        Public Sub New(prevFocusedColumn As GridColumn, focusedColumn As GridColumn)
-            Me.PrevFocusedColumn = prevFocusedColumn
-            Me.FocusedColumn = focusedColumn
-        End Sub
-        Public ReadOnly Property PrevFocusedColumn As GridColumn
-        Public ReadOnly Property FocusedColumn As GridColumn
     End Class
 
     Public Class CellValueChangedEventArgs
@@ -52,71 +34,18 @@ Namespace DevExpress.XtraGrid.Views.Base
         Public ReadOnly Property Value As Object
     End Class
 
-    Public Class RowObjectEventArgs
-        Inherits EventArgs
-        Public Sub New(rowHandle As Integer, row As Object)
-            Me.RowHandle = rowHandle
-            Me.Row = row
-        End Sub
-        Public ReadOnly Property RowHandle As Integer
-        Public ReadOnly Property Row As Object
-    End Class
-
-    Public Class ValidateRowEventArgs
-        Inherits RowObjectEventArgs
-        Public Sub New(rowHandle As Integer, row As Object)
-            MyBase.New(rowHandle, row)
-        End Sub
-        Public Property Valid As Boolean = True
-        Public Property ErrorText As String = ""
-    End Class
-
-    Public Class InvalidRowExceptionEventArgs
-        Inherits EventArgs
-        Public Sub New(errorText As String, row As Object)
-            Me.ErrorText = errorText
-            Me.Row = row
-        End Sub
-        Public Property ErrorText As String
-        Public ReadOnly Property Row As Object
-        Public Property WindowCaption As String = ""
-        Public Property ExceptionMode As DevExpress.XtraEditors.Controls.ExceptionMode = DevExpress.XtraEditors.Controls.ExceptionMode.DisplayError
-    End Class
-
     Public Class CustomColumnDataEventArgs
         Inherits EventArgs
-        Public Sub New(column As GridColumn, listSourceRowIndex As Integer, row As Object, value As Object, isGetData As Boolean)
+        Public Sub New(column As GridColumn, row As Object, value As Object, isGetData As Boolean)
             Me.Column = column
-            Me.ListSourceRowIndex = listSourceRowIndex
             Me.Row = row
             Me.Value = value
             Me.IsGetData = isGetData
         End Sub
         Public ReadOnly Property Column As GridColumn
-        Public ReadOnly Property ListSourceRowIndex As Integer
         Public ReadOnly Property Row As Object
         Public Property Value As Object
         Public ReadOnly Property IsGetData As Boolean
-        Public ReadOnly Property IsSetData As Boolean
-            Get
-                Return Not IsGetData
-            End Get
-        End Property
-    End Class
-
-    Public Class CustomColumnDisplayTextEventArgs
-        Inherits EventArgs
-        Public Sub New(column As GridColumn, value As Object, displayText As String, listSourceRowIndex As Integer)
-            Me.Column = column
-            Me.Value = value
-            Me.DisplayText = displayText
-            Me.ListSourceRowIndex = listSourceRowIndex
-        End Sub
-        Public ReadOnly Property Column As GridColumn
-        Public ReadOnly Property Value As Object
-        Public Property DisplayText As String
-        Public ReadOnly Property ListSourceRowIndex As Integer
-        Public ReadOnly Property IsForGroupRow As Boolean
     End Class
 
     Public Class CustomDrawEventArgs
@@ -176,15 +105,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
     Public Delegate Sub PopupMenuShowingEventHandler(sender As Object, e As PopupMenuShowingEventArgs)
     Public Delegate Sub CustomRowCellEditEventHandler(sender As Object, e As CustomRowCellEditEventArgs)
     Public Delegate Sub CustomMasterRowEventHandler(sender As Object, e As CustomMasterRowEventArgs)
-    Public Delegate Sub InitNewRowEventHandler(sender As Object, e As InitNewRowEventArgs)
-
-    Public Class InitNewRowEventArgs
-        Inherits EventArgs
-        Public Sub New(rowHandle As Integer)
-            Me.RowHandle = rowHandle
-        End Sub
-        Public ReadOnly Property RowHandle As Integer
-    End Class
 
     Public Class RowClickEventArgs
         Inherits DevExpress.Utils.DXMouseEventArgs
@@ -230,7 +150,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
         End Sub
         Public ReadOnly Property RowHandle As Integer
         Public ReadOnly Property Appearance As AppearanceObject
-        Public Property HighPriority As Boolean
     End Class
 
     Public Class FooterCellCustomDrawEventArgs
@@ -339,7 +258,6 @@ Namespace DevExpress.XtraGrid.Views.Grid.ViewInfo
         Public Property RowHandle As Integer = DevExpress.XtraGrid.GridControl.InvalidRowHandle
         Public Property Column As GridColumn
         Public Property Band As DevExpress.XtraGrid.Views.BandedGrid.GridBand
-        Public Property HitPoint As Point
         Public Property FooterCell As GridFooterCellInfoArgs
 
         Public ReadOnly Property InRow As Boolean
@@ -348,39 +266,9 @@ Namespace DevExpress.XtraGrid.Views.Grid.ViewInfo
             End Get
         End Property
 
-        Public ReadOnly Property InRowCell As Boolean
-            Get
-                Return HitTest = GridHitTest.RowCell
-            End Get
-        End Property
-
         Public ReadOnly Property InColumn As Boolean
             Get
                 Return HitTest = GridHitTest.Column
-            End Get
-        End Property
-
-        Public ReadOnly Property InColumnPanel As Boolean
-            Get
-                Return HitTest = GridHitTest.Column OrElse HitTest = GridHitTest.ColumnPanel
-            End Get
-        End Property
-
-        Public ReadOnly Property InGroupPanel As Boolean
-            Get
-                Return HitTest = GridHitTest.GroupPanel
-            End Get
-        End Property
-
-        Public ReadOnly Property InFooter As Boolean
-            Get
-                Return HitTest = GridHitTest.Footer
-            End Get
-        End Property
-
-        Public ReadOnly Property InGroupRow As Boolean
-            Get
-                Return False
             End Get
         End Property
 

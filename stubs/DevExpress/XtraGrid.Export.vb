@@ -74,33 +74,6 @@ Namespace DevExpress.XtraGrid
             End Using
         End Sub
 
-        Public Sub WriteCsv(t As DataTable, path As String)
-            Dim q = Function(s As String) """" & If(s, "").Replace("""", """""") & """"
-            Dim sb As New StringBuilder()
-            sb.AppendLine(String.Join(",", t.Columns.Cast(Of DataColumn)().Select(Function(x) q(x.ColumnName))))
-            For Each r As DataRow In t.Rows
-                sb.AppendLine(String.Join(",", r.ItemArray.Select(Function(x) q(Convert.ToString(x)))))
-            Next
-            File.WriteAllText(path, sb.ToString(), New UTF8Encoding(True))
-        End Sub
-
-        Public Sub WriteHtml(t As DataTable, path As String)
-            Dim sb As New StringBuilder("<html><head><meta charset=""utf-8""></head><body><table border=""1"" cellspacing=""0""><tr>")
-            For Each c As DataColumn In t.Columns
-                sb.Append("<th>").Append(Esc(c.ColumnName)).Append("</th>")
-            Next
-            sb.Append("</tr>")
-            For Each r As DataRow In t.Rows
-                sb.Append("<tr>")
-                For Each v As Object In r.ItemArray
-                    sb.Append("<td>").Append(Esc(Convert.ToString(v))).Append("</td>")
-                Next
-                sb.Append("</tr>")
-            Next
-            sb.Append("</table></body></html>")
-            File.WriteAllText(path, sb.ToString(), New UTF8Encoding(False))
-        End Sub
-
         ' Text lines laid out in fixed columns, one page per 50 lines, in the PDF base font.
         Public Sub WritePdf(t As DataTable, path As String)
             Dim widths As Integer() = t.Columns.Cast(Of DataColumn)().Select(Function(c) Math.Min(30, Math.Max(c.ColumnName.Length, t.Rows.Cast(Of DataRow)().Select(Function(r) Convert.ToString(r(c)).Length).DefaultIfEmpty(0).Max()))).ToArray()

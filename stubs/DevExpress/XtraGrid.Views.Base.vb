@@ -42,21 +42,15 @@ Namespace DevExpress.XtraGrid.Views.Base
         Public Property Name As String = ""
         Public Property Tag As Object
         Public Property ViewCaption As String = ""
-        Public Property LevelName As String = ""
         Public Property ViewCaptionHeight As Integer = -1
         Public Property DetailHeight As Integer = 350
         Public Event Click As EventHandler
         Public Event DoubleClick As EventHandler
         Public Event KeyDown As KeyEventHandler
-        Public Event KeyUp As KeyEventHandler
-        Public Event KeyPress As KeyPressEventHandler
-        Public Event MouseDown As MouseEventHandler
         Public Event MouseUp As MouseEventHandler
         Public Event MouseMove As MouseEventHandler
         Public Event GotFocus As EventHandler
-        Public Event LostFocus As EventHandler
         Public Event DataSourceChanged As EventHandler
-        Public Event Layout As EventHandler
 
         Public Sub New()
         End Sub
@@ -91,12 +85,6 @@ Namespace DevExpress.XtraGrid.Views.Base
             End Get
         End Property
 
-        Public ReadOnly Property IsFocusedView As Boolean
-            Get
-                Return m_grid IsNot Nothing AndAlso m_grid.FocusedView Is Me
-            End Get
-        End Property
-
         Public Overridable ReadOnly Property IsEditing As Boolean
             Get
                 Return False
@@ -118,22 +106,6 @@ Namespace DevExpress.XtraGrid.Views.Base
         Public Overridable Sub EndUpdate()
             m_updateCount = Math.Max(0, m_updateCount - 1)
             If m_updateCount = 0 Then LayoutChanged()
-        End Sub
-
-        Public Sub BeginDataUpdate()
-            BeginUpdate()
-        End Sub
-
-        Public Sub EndDataUpdate()
-            EndUpdate()
-        End Sub
-
-        Public Sub BeginSort()
-            BeginUpdate()
-        End Sub
-
-        Public Sub EndSort()
-            EndUpdate()
         End Sub
 
         Public Overridable Sub LayoutChanged()
@@ -160,10 +132,6 @@ Namespace DevExpress.XtraGrid.Views.Base
             If IsShown Then m_host.Refresh()
         End Sub
 
-        Public Sub InvalidateRows()
-            Invalidate()
-        End Sub
-
         Protected Overridable Sub RaiseDataSourceChanged()
             RaiseEvent DataSourceChanged(Me, EventArgs.Empty)
         End Sub
@@ -184,18 +152,6 @@ Namespace DevExpress.XtraGrid.Views.Base
             RaiseEvent KeyDown(Me, e)
         End Sub
 
-        Friend Sub OnKeyUp(e As KeyEventArgs)
-            RaiseEvent KeyUp(Me, e)
-        End Sub
-
-        Friend Sub OnKeyPress(e As KeyPressEventArgs)
-            RaiseEvent KeyPress(Me, e)
-        End Sub
-
-        Friend Sub OnMouseDown(e As MouseEventArgs)
-            RaiseEvent MouseDown(Me, e)
-        End Sub
-
         Friend Sub OnMouseUp(e As MouseEventArgs)
             RaiseEvent MouseUp(Me, e)
         End Sub
@@ -208,9 +164,6 @@ Namespace DevExpress.XtraGrid.Views.Base
             RaiseEvent GotFocus(Me, e)
         End Sub
 
-        Friend Sub OnLostFocus(e As EventArgs)
-            RaiseEvent LostFocus(Me, e)
-        End Sub
     End Class
 
     ' A focused or selected cell.
@@ -234,20 +187,11 @@ Namespace DevExpress.XtraGrid.Views.Base
         Public Property KeepFocusedRowOnUpdate As Boolean = True
         Public Property AutoSelectAllInEditor As Boolean = True
         Public Property FocusLeaveOnTab As Boolean
-        Public Property AllowIncrementalSearch As Boolean
-        Public Property CacheValuesOnRowUpdating As CacheRowValuesMode
     End Class
-
-    Public Enum CacheRowValuesMode
-        CacheAll = 0
-        Disabled = 1
-    End Enum
 
     Partial Public Class ColumnViewOptionsSelection
         Public Property MultiSelect As Boolean
         Public Property EnableAppearanceFocusedCell As Boolean = True
-        Public Property EnableAppearanceFocusedRow As Boolean = True
-        Public Property EnableAppearanceHideSelection As Boolean = True
     End Class
 
     Partial Public Class ColumnViewOptionsView
@@ -258,16 +202,11 @@ Namespace DevExpress.XtraGrid.Views.Base
 
     Partial Public Class ColumnViewOptionsFilter
         Public Property ColumnFilterPopupMaxRecordsCount As Integer = -1
-        Public Property AllowFilterEditor As Boolean = True
-        Public Property AllowColumnMRUFilterList As Boolean = True
-        Public Property AllowMRUFilterList As Boolean = True
     End Class
 
     Partial Public Class ColumnViewOptionsFind
         Public Property HighlightFindResults As Boolean = True
-        Public Property AlwaysVisible As Boolean
         Public Property ShowCloseButton As Boolean = True
-        Public Property FindNullPrompt As String = ""
     End Class
 
     ' The filter the code sets on a view, as a row filter over its source.
@@ -286,27 +225,11 @@ Namespace DevExpress.XtraGrid.Views.Base
             End Get
         End Property
 
-        Public ReadOnly Property Expression As String
-            Get
-                Return m_text
-            End Get
-        End Property
-
-        Public ReadOnly Property IsEmpty As Boolean
-            Get
-                Return m_text = ""
-            End Get
-        End Property
-
         Public Sub Clear()
             If m_view.FindText <> "" Then m_view.ClearFindFilter()
             If m_text = "" Then Return
             m_text = ""
             m_view.ApplySortFilter()
-        End Sub
-
-        Public Sub NonColumnFilter(filter As String)
-            m_view.ActiveFilterString = filter
         End Sub
 
         Public Overrides Function ToString() As String

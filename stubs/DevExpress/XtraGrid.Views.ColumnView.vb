@@ -20,6 +20,7 @@ Namespace DevExpress.XtraGrid.Views.Base
         Private m_source As Object
         Private m_list As IList
         Private m_dv As DataView
+        Friend m_retiredDv As DataView
         Private m_bindingList As IBindingList
         Private m_baseFilter As String = ""
         Private m_baseSort As String = ""
@@ -47,26 +48,13 @@ Namespace DevExpress.XtraGrid.Views.Base
         Public ReadOnly Property SortInfo As GridColumnSortInfoCollection
         Public ReadOnly Property ActiveFilter As ViewFilter
         Public ReadOnly Property OptionsFind As New ColumnViewOptionsFind
-        Public ReadOnly Property FormatRules As New ArrayList
-        Public ReadOnly Property FormatConditions As New ArrayList
 
         Public Event FocusedRowChanged As FocusedRowChangedEventHandler
-        Public Event FocusedColumnChanged As FocusedColumnChangedEventHandler
         Public Event CellValueChanged As CellValueChangedEventHandler
-        Public Event CellValueChanging As CellValueChangedEventHandler
         Public Event ShowingEditor As CancelEventHandler
-        Public Event ShownEditor As EventHandler
-        Public Event HiddenEditor As EventHandler
-        Public Event InitNewRow As DevExpress.XtraGrid.Views.Grid.InitNewRowEventHandler
-        Public Event ValidateRow As ValidateRowEventHandler
-        Public Event InvalidRowException As InvalidRowExceptionEventHandler
-        Public Event RowUpdated As RowObjectEventHandler
         Public Event RowDeleted As RowDeletedEventHandler
         Public Event CustomUnboundColumnData As CustomColumnDataEventHandler
-        Public Event CustomColumnDisplayText As CustomColumnDisplayTextEventHandler
         Public Event SelectionChanged As SelectionChangedEventHandler
-        Public Event ColumnFilterChanged As EventHandler
-        Public Event RowCountChanged As EventHandler
 
         Public Sub New()
             Me.New(Nothing)
@@ -115,7 +103,8 @@ Namespace DevExpress.XtraGrid.Views.Base
                 m_syncing = False
             End Try
             SyncFocusToGrid()
-            If prevFocused <> m_focused Then RaiseFocusedRowChanged(prevFocused, m_focused)
+            ' New rows: the focused row is another row even when its handle stays the same.
+            If prevFocused <> m_focused OrElse m_focused >= 0 Then RaiseFocusedRowChanged(prevFocused, m_focused)
         End Sub
 
         ' The options that every view kind carries; the derived views create their own kinds and shadow the properties.
@@ -166,6 +155,8 @@ Namespace DevExpress.XtraGrid.Views.Base
 
         Private Sub BuildList()
             If m_bindingList IsNot Nothing Then RemoveHandler m_bindingList.ListChanged, AddressOf List_Changed
+            ' The view made on the old table is let go once the grid shows the new rows (BindGrid).
+            If m_dv IsNot Nothing AndAlso m_dv IsNot m_source Then m_retiredDv = m_dv
             m_list = Nothing : m_dv = Nothing : m_bindingList = Nothing : m_props = Nothing
             m_baseFilter = "" : m_baseSort = ""
             m_unbound.Clear()
@@ -231,7 +222,6 @@ Namespace DevExpress.XtraGrid.Views.Base
                     End If
                     m_selRows.RemoveAll(Function(r) r >= n)
                     m_selCells.RemoveAll(Function(c) c.RowHandle >= n)
-                    RaiseEvent RowCountChanged(Me, EventArgs.Empty)
                 Case ListChangedType.PropertyDescriptorAdded, ListChangedType.PropertyDescriptorDeleted
                     m_props = ListBindingHelper.GetListItemProperties(m_list)
             End Select
@@ -264,18 +254,6 @@ Namespace DevExpress.XtraGrid.Views.Base
             Return rowHandle >= 0 AndAlso rowHandle < RowCount
         End Function
 
-        Public Function IsDataRow(rowHandle As Integer) As Boolean
-            Return IsValidRowHandle(rowHandle)
-        End Function
-
-        Public Function IsNewItemRow(rowHandle As Integer) As Boolean
-            Return rowHandle = GridControl.NewItemRowHandle
-        End Function
-
-        Public Function IsGroupRow(rowHandle As Integer) As Boolean
-            Return False
-        End Function
-
         ' The list item behind a handle (a DataRowView for table sources).
         Public Function GetRow(rowHandle As Integer) As Object
             If rowHandle = GridControl.NewItemRowHandle Then rowHandle = RowCount - 1
@@ -288,18 +266,8 @@ Namespace DevExpress.XtraGrid.Views.Base
             Return If(r Is Nothing, Nothing, r.Row)
         End Function
 
-        Public Function GetFocusedRow() As Object
-            Return GetRow(m_focused)
-        End Function
-
         Public Function GetFocusedDataRow() As DataRow
             Return GetDataRow(m_focused)
-        End Function
-
-        Public Function GetDataSourceRowIndex(rowHandle As Integer) As Integer
-            Dim r As DataRow = GetDataRow(rowHandle)
-            If r IsNot Nothing Then Return r.Table.Rows.IndexOf(r)
-            Return rowHandle
         End Function
 
         Public Function GetRowHandle(dataSourceIndex As Integer) As Integer
@@ -316,20 +284,6 @@ Namespace DevExpress.XtraGrid.Views.Base
             For i As Integer = 0 To m_list.Count - 1
                 Dim o As Object = m_list(i)
                 If o Is row OrElse (TypeOf o Is DataRowView AndAlso CType(o, DataRowView).Row Is row) Then Return i
-            Next
-            Return GridControl.InvalidRowHandle
-        End Function
-
-        Public Function LocateByValue(fieldName As String, value As Object) As Integer
-            For i As Integer = 0 To RowCount - 1
-                If Object.Equals(GetRowCellValue(i, fieldName), value) Then Return i
-            Next
-            Return GridControl.InvalidRowHandle
-        End Function
-
-        Public Function LocateByValue(startRowHandle As Integer, column As GridColumn, value As Object) As Integer
-            For i As Integer = Math.Max(0, startRowHandle) To RowCount - 1
-                If Object.Equals(GetRowCellValue(i, column), value) Then Return i
             Next
             Return GridControl.InvalidRowHandle
         End Function
@@ -369,7 +323,7 @@ Namespace DevExpress.XtraGrid.Views.Base
             Dim v As Object = Nothing
             If m_unbound.TryGetValue(key, values) Then values.TryGetValue(fieldName, v)
             If col IsNot Nothing Then
-                Dim e As New CustomColumnDataEventArgs(col, GetDataSourceRowIndex(rowHandle), row, v, True)
+                Dim e As New CustomColumnDataEventArgs(col, row, v, True)
                 RaiseEvent CustomUnboundColumnData(Me, e)
                 v = e.Value
             End If
@@ -404,7 +358,7 @@ Namespace DevExpress.XtraGrid.Views.Base
                 Dim key As Object = RowKey(row)
                 If Not m_unbound.ContainsKey(key) Then m_unbound(key) = New Dictionary(Of String, Object)(StringComparer.OrdinalIgnoreCase)
                 m_unbound(key)(fieldName) = value
-                If col IsNot Nothing Then RaiseEvent CustomUnboundColumnData(Me, New CustomColumnDataEventArgs(col, GetDataSourceRowIndex(rowHandle), row, value, False))
+                If col IsNot Nothing Then RaiseEvent CustomUnboundColumnData(Me, New CustomColumnDataEventArgs(col, row, value, False))
                 If Dgv IsNot Nothing Then Dgv.Invalidate()
             End If
             If raise Then
@@ -434,26 +388,10 @@ Namespace DevExpress.XtraGrid.Views.Base
             End Try
         End Function
 
-        Public Function GetFocusedRowCellValue(column As GridColumn) As Object
-            Return GetRowCellValue(m_focused, column)
-        End Function
-
-        Public Function GetFocusedRowCellValue(fieldName As String) As Object
-            Return GetRowCellValue(m_focused, fieldName)
-        End Function
-
-        Public Sub SetFocusedRowCellValue(column As GridColumn, value As Object)
-            SetRowCellValue(m_focused, column, value)
-        End Sub
-
-        Public Sub SetFocusedRowCellValue(fieldName As String, value As Object)
-            SetRowCellValue(m_focused, fieldName, value)
-        End Sub
-
         Public Property FocusedValue As Object
             Get
                 If m_focusedCol Is Nothing Then Return Nothing
-                If IsEditing Then Return EditingValue
+                If InplaceEditor IsNot Nothing Then Return InplaceEditor.EditValue
                 Return GetRowCellValue(m_focused, m_focusedCol)
             End Get
             Set(value As Object)
@@ -473,23 +411,6 @@ Namespace DevExpress.XtraGrid.Views.Base
             End If
         End Sub
 
-        Public Property EditingValue As Object
-            Get
-                If InplaceEditor IsNot Nothing Then Return InplaceEditor.EditValue
-                If IsShown AndAlso Dgv.IsCurrentCellInEditMode AndAlso Dgv.EditingControl IsNot Nothing Then Return Dgv.EditingControl.Text
-                Return GetRowCellValue(m_focused, m_focusedCol)
-            End Get
-            Set(value As Object)
-                If InplaceEditor IsNot Nothing Then
-                    InplaceEditor.EditValue = value
-                ElseIf IsShown AndAlso Dgv.IsCurrentCellInEditMode AndAlso Dgv.EditingControl IsNot Nothing Then
-                    Dgv.EditingControl.Text = Convert.ToString(value)
-                Else
-                    SetFocusedValue(value)
-                End If
-            End Set
-        End Property
-
         ' The text a cell shows: its format, then the editor's text (look-ups), then CustomColumnDisplayText.
         Public Function GetRowCellDisplayText(rowHandle As Integer, column As GridColumn) As String
             If column Is Nothing Then Return ""
@@ -504,14 +425,6 @@ Namespace DevExpress.XtraGrid.Views.Base
 
         Public Function GetFocusedDisplayText() As String
             Return GetRowCellDisplayText(m_focused, m_focusedCol)
-        End Function
-
-        Public Function GetFocusedRowCellDisplayText(column As GridColumn) As String
-            Return GetRowCellDisplayText(m_focused, column)
-        End Function
-
-        Public Function GetFocusedRowCellDisplayText(fieldName As String) As String
-            Return GetRowCellDisplayText(m_focused, fieldName)
         End Function
 
         Friend Function DisplayText(rowHandle As Integer, column As GridColumn, value As Object) As String
@@ -531,9 +444,7 @@ Namespace DevExpress.XtraGrid.Views.Base
                 Catch ex As Exception
                 End Try
             End If
-            Dim e As New CustomColumnDisplayTextEventArgs(column, value, text, GetDataSourceRowIndex(rowHandle))
-            RaiseEvent CustomColumnDisplayText(Me, e)
-            Return e.DisplayText
+            Return text
         End Function
 
 #End Region
@@ -545,29 +456,6 @@ Namespace DevExpress.XtraGrid.Views.Base
                 Return New GridColumnReadOnlyCollection(m_visibleCols.ToArray())
             End Get
         End Property
-
-        Public ReadOnly Property SortedColumns As GridColumnReadOnlyCollection
-            Get
-                Return New GridColumnReadOnlyCollection(Columns.Where(Function(c) c.SortOrder <> ColumnSortOrder.None).OrderBy(Function(c) c.SortIndex).ToArray())
-            End Get
-        End Property
-
-        Public ReadOnly Property GroupedColumns As GridColumnReadOnlyCollection
-            Get
-                Return New GridColumnReadOnlyCollection(Columns.Where(Function(c) c.GroupIndex >= 0).OrderBy(Function(c) c.GroupIndex).ToArray())
-            End Get
-        End Property
-
-        Public ReadOnly Property GroupCount As Integer
-            Get
-                Return GroupedColumns.Count
-            End Get
-        End Property
-
-        Public Function GetVisibleColumn(visibleIndex As Integer) As GridColumn
-            If visibleIndex < 0 OrElse visibleIndex >= m_visibleCols.Count Then Return Nothing
-            Return m_visibleCols(visibleIndex)
-        End Function
 
         ' One column for each field of the source, shown in the source's order.
         Public Sub PopulateColumns()
@@ -717,9 +605,6 @@ Namespace DevExpress.XtraGrid.Views.Base
         Public Sub ShowFindPanel()
         End Sub
 
-        Public Sub HideFindPanel()
-        End Sub
-
         Private m_sortDirty As Boolean
 
         Friend Sub ApplySortFilter()
@@ -753,7 +638,6 @@ Namespace DevExpress.XtraGrid.Views.Base
             If m_activeFilterEnabled AndAlso ActiveFilter.m_text <> "" Then filters.Add("(" & ToRowFilter(ActiveFilter.m_text) & ")")
             If m_findFilter <> "" Then filters.Add("(" & m_findFilter & ")")
             Dim filterText As String = String.Join(" AND ", filters)
-            Dim prevCount As Integer = RowCount
             Dim prevFocused As Integer = m_focused
             m_syncing = True
             Try
@@ -780,7 +664,6 @@ Namespace DevExpress.XtraGrid.Views.Base
             End Try
             If m_focused >= RowCount Then m_focused = If(RowCount > 0, RowCount - 1, GridControl.InvalidRowHandle)
             If m_focused = GridControl.InvalidRowHandle AndAlso RowCount > 0 Then m_focused = 0
-            If prevCount <> RowCount Then RaiseEvent ColumnFilterChanged(Me, EventArgs.Empty)
             If prevFocused <> m_focused AndAlso m_updateCount = 0 AndAlso raiseFocus Then
                 SyncFocusToGrid()
                 RaiseFocusedRowChanged(prevFocused, m_focused)
@@ -833,17 +716,15 @@ Namespace DevExpress.XtraGrid.Views.Base
             End Get
             Set(value As GridColumn)
                 If value Is m_focusedCol Then Return
-                Dim prev As GridColumn = m_focusedCol
                 m_focusedCol = value
                 SyncFocusToGrid()
-                RaiseEvent FocusedColumnChanged(Me, New FocusedColumnChangedEventArgs(prev, value))
             End Set
         End Property
 
         Friend Sub RaiseFocusedRowChanged(prev As Integer, current As Integer)
             SyncCurrency()
             If IsMainShown Then GridControl.UpdateDetail()
-            RaiseEvent FocusedRowChanged(Me, New FocusedRowChangedEventArgs(prev, current))
+            RaiseEvent FocusedRowChanged(Me, New FocusedRowChangedEventArgs(current))
         End Sub
 
         ' A table source's current row (what editors bound to the same table show) follows the focused row, and back.
@@ -892,26 +773,6 @@ Namespace DevExpress.XtraGrid.Views.Base
             If h >= 0 AndAlso h <> m_focused Then FocusedRowHandle = h
         End Sub
 
-        Public Sub MoveFirst()
-            FocusedRowHandle = 0
-        End Sub
-
-        Public Sub MoveLast()
-            FocusedRowHandle = RowCount - 1
-        End Sub
-
-        Public Sub MoveNext()
-            FocusedRowHandle = m_focused + 1
-        End Sub
-
-        Public Sub MovePrev()
-            If m_focused > 0 Then FocusedRowHandle = m_focused - 1
-        End Sub
-
-        Public Sub MoveBy(delta As Integer)
-            FocusedRowHandle = Math.Max(0, m_focused + delta)
-        End Sub
-
         Public Function GetSelectedRows() As Integer()
             If Not OptionsSelection.MultiSelect Then
                 Return If(m_focused >= 0, {m_focused}, New Integer() {})
@@ -954,14 +815,6 @@ Namespace DevExpress.XtraGrid.Views.Base
             RaiseSelectionChanged(New SelectionChangedEventArgs(CollectionChangeAction.Remove, rowHandle))
         End Sub
 
-        Public Sub SelectRange(startRowHandle As Integer, endRowHandle As Integer)
-            For r As Integer = Math.Min(startRowHandle, endRowHandle) To Math.Max(startRowHandle, endRowHandle)
-                If IsValidRowHandle(r) AndAlso Not m_selRows.Contains(r) Then m_selRows.Add(r)
-            Next
-            PushSelectionToGrid()
-            RaiseSelectionChanged(New SelectionChangedEventArgs(CollectionChangeAction.Refresh, -1))
-        End Sub
-
         Public Sub SelectAll()
             m_selRows.Clear() : m_selCells.Clear()
             For r As Integer = 0 To RowCount - 1
@@ -983,11 +836,6 @@ Namespace DevExpress.XtraGrid.Views.Base
             If Not m_selCells.Any(Function(c) c.RowHandle = rowHandle AndAlso c.Column Is column) Then m_selCells.Add(New GridCell(rowHandle, column))
             PushSelectionToGrid()
             RaiseSelectionChanged(New SelectionChangedEventArgs(CollectionChangeAction.Add, rowHandle))
-        End Sub
-
-        Public Sub UnselectCell(rowHandle As Integer, column As GridColumn)
-            m_selCells.RemoveAll(Function(c) c.RowHandle = rowHandle AndAlso c.Column Is column)
-            PushSelectionToGrid()
         End Sub
 
         ' The selected cells, in row then column order; a selected row counts with all its shown columns.
@@ -1063,28 +911,6 @@ Namespace DevExpress.XtraGrid.Views.Base
 
 #Region " Rows: add, delete, update "
 
-        ' A new row at the end of the source, focused; InitNewRow lets the code fill it.
-        Public Overridable Sub AddNewRow()
-            If m_list Is Nothing Then Return
-            Dim bl As IBindingList = TryCast(m_list, IBindingList)
-            CloseEditor()
-            If bl IsNot Nothing AndAlso bl.AllowNew Then
-                Dim o As Object = bl.AddNew()
-                Dim drv As DataRowView = TryCast(o, DataRowView)
-                If drv IsNot Nothing Then drv.EndEdit()
-            ElseIf TypeOf m_list Is IList AndAlso Not m_list.IsFixedSize Then
-                Dim t As Type = ListBindingHelper.GetListItemType(m_list)
-                m_list.Add(Activator.CreateInstance(t))
-            Else
-                Return
-            End If
-            Dim h As Integer = RowCount - 1
-            Dim drvNew As DataRowView = TryCast(m_list(h), DataRowView)
-            If drvNew IsNot Nothing AndAlso m_dv IsNot Nothing Then h = FindRow(drvNew.Row)
-            If h < 0 Then h = RowCount - 1
-            FocusedRowHandle = h
-            RaiseEvent InitNewRow(Me, New DevExpress.XtraGrid.Views.Grid.InitNewRowEventArgs(h))
-        End Sub
 
         Public Sub DeleteRow(rowHandle As Integer)
             Dim row As Object = GetRow(rowHandle)
@@ -1122,34 +948,6 @@ Namespace DevExpress.XtraGrid.Views.Base
             m_selRows.Clear() : m_selCells.Clear()
         End Sub
 
-        ' Ends the edit of the focused row and raises ValidateRow; False when a handler refused it.
-        Public Function UpdateCurrentRow() As Boolean
-            If Not PostEditor() Then Return False
-            Return ValidateAndEnd(m_focused)
-        End Function
-
-        Friend Function ValidateAndEnd(rowHandle As Integer) As Boolean
-            Dim row As Object = GetRow(rowHandle)
-            If row Is Nothing Then Return True
-            Dim e As New ValidateRowEventArgs(rowHandle, row)
-            RaiseEvent ValidateRow(Me, e)
-            If Not e.Valid Then
-                Dim ie As New InvalidRowExceptionEventArgs(e.ErrorText, row)
-                RaiseEvent InvalidRowException(Me, ie)
-                If ie.ExceptionMode = DevExpress.XtraEditors.Controls.ExceptionMode.DisplayError Then MessageBox.Show(If(e.ErrorText = "", "Invalid row", e.ErrorText))
-                Return False
-            End If
-            Dim edit As IEditableObject = TryCast(row, IEditableObject)
-            If edit IsNot Nothing Then edit.EndEdit()
-            RaiseEvent RowUpdated(Me, New RowObjectEventArgs(rowHandle, row))
-            Return True
-        End Function
-
-        Public Sub CancelUpdateCurrentRow()
-            Dim edit As IEditableObject = TryCast(GetRow(m_focused), IEditableObject)
-            If IsShown AndAlso Dgv.IsCurrentCellInEditMode Then Dgv.CancelEdit()
-            If edit IsNot Nothing Then edit.CancelEdit()
-        End Sub
 
         Public Sub RefreshData()
             If m_list Is Nothing Then
@@ -1168,27 +966,11 @@ Namespace DevExpress.XtraGrid.Views.Base
             If IsShown AndAlso rowHandle >= 0 AndAlso rowHandle < Dgv.Rows.Count Then Dgv.InvalidateRow(rowHandle)
         End Sub
 
-        Public Sub RefreshRowCell(rowHandle As Integer, column As GridColumn)
-            RefreshRow(rowHandle)
-        End Sub
-
-        Public Sub InvalidateRow(rowHandle As Integer)
-            RefreshRow(rowHandle)
-        End Sub
-
-        Public Sub InvalidateRowCell(rowHandle As Integer, column As GridColumn)
-            RefreshRow(rowHandle)
-        End Sub
-
         Public Sub UpdateSummary()
             UpdateFooter()
         End Sub
 
         Public Sub UpdateTotalSummary()
-            UpdateFooter()
-        End Sub
-
-        Public Sub UpdateGroupSummary()
             UpdateFooter()
         End Sub
 
@@ -1227,14 +1009,6 @@ Namespace DevExpress.XtraGrid.Views.Base
             End Get
         End Property
 
-        ' The open editor: the repository editor laid over the cell, else the grid's own text box.
-        Public ReadOnly Property ActiveEditor As Control
-            Get
-                If InplaceEditor IsNot Nothing Then Return InplaceEditor
-                If IsShown AndAlso Dgv.IsCurrentCellInEditMode Then Return Dgv.EditingControl
-                Return Nothing
-            End Get
-        End Property
 
         Public Sub ShowEditor()
             If Not IsShown Then Return
@@ -1254,17 +1028,6 @@ Namespace DevExpress.XtraGrid.Views.Base
             End Try
         End Sub
 
-        ' Writes the editor's value into the cell, keeping the editor open.
-        Public Function PostEditor() As Boolean
-            If Not IsShown Then Return True
-            If InplaceEditor IsNot Nothing Then Return PostInplace()
-            Try
-                If Dgv.IsCurrentCellInEditMode Then Return Dgv.CommitEdit(DataGridViewDataErrorContexts.Commit)
-            Catch ex As Exception
-                Return False
-            End Try
-            Return True
-        End Function
 
         Public Sub CloseEditor()
             If Not IsShown Then Return
@@ -1283,27 +1046,11 @@ Namespace DevExpress.XtraGrid.Views.Base
             RaiseEvent CellValueChanged(Me, e)
         End Sub
 
-        Friend Sub RaiseCellValueChanging(e As CellValueChangedEventArgs)
-            RaiseEvent CellValueChanging(Me, e)
-        End Sub
-
         Friend Function RaiseShowingEditor() As Boolean
             Dim e As New CancelEventArgs()
             RaiseEvent ShowingEditor(Me, e)
             Return Not e.Cancel
         End Function
-
-        Friend Sub RaiseShownEditor()
-            RaiseEvent ShownEditor(Me, EventArgs.Empty)
-        End Sub
-
-        Friend Sub RaiseHiddenEditor()
-            RaiseEvent HiddenEditor(Me, EventArgs.Empty)
-        End Sub
-
-        Friend Sub RaiseInitNewRow(rowHandle As Integer)
-            RaiseEvent InitNewRow(Me, New DevExpress.XtraGrid.Views.Grid.InitNewRowEventArgs(rowHandle))
-        End Sub
 
 #End Region
 
@@ -1334,28 +1081,12 @@ Namespace DevExpress.XtraGrid.Views.Base
             GridExport.WriteXlsx(ExportTable(), filePath)
         End Sub
 
-        Public Sub ExportToXls(filePath As String)
-            GridExport.WriteXlsx(ExportTable(), filePath)
-        End Sub
-
-        Public Sub ExportToCsv(filePath As String)
-            GridExport.WriteCsv(ExportTable(), filePath)
-        End Sub
-
         Public Sub ExportToPdf(filePath As String)
             GridExport.WritePdf(ExportTable(), filePath)
         End Sub
 
-        Public Sub ExportToHtml(filePath As String)
-            GridExport.WriteHtml(ExportTable(), filePath)
-        End Sub
-
         Public Sub ShowPrintPreview()
             GridExport.ShowPreview(ExportTable(), If(ViewCaption = "", Name, ViewCaption))
-        End Sub
-
-        Public Sub ShowRibbonPrintPreview()
-            ShowPrintPreview()
         End Sub
 
         Public Sub Print()
@@ -1364,85 +1095,7 @@ Namespace DevExpress.XtraGrid.Views.Base
 
 #End Region
 
-#Region " Layout save and restore "
 
-        ' Columns' order, visibility, width and sorting, and the filter, written as XML.
-        Public Sub SaveLayoutToXml(filePath As String)
-            Using s As New IO.FileStream(filePath, IO.FileMode.Create)
-                SaveLayoutToStream(s)
-            End Using
-        End Sub
-
-        Public Sub SaveLayoutToStream(stream As IO.Stream)
-            Dim doc As New Xml.XmlDocument()
-            Dim root As Xml.XmlElement = doc.CreateElement("GridLayout")
-            doc.AppendChild(root)
-            root.SetAttribute("Filter", ActiveFilterString)
-            For Each c As GridColumn In Columns
-                Dim el As Xml.XmlElement = doc.CreateElement("Column")
-                el.SetAttribute("Name", c.Name)
-                el.SetAttribute("FieldName", c.FieldName)
-                el.SetAttribute("VisibleIndex", c.VisibleIndex.ToString(CultureInfo.InvariantCulture))
-                el.SetAttribute("Width", c.Width.ToString(CultureInfo.InvariantCulture))
-                el.SetAttribute("SortOrder", CInt(c.SortOrder).ToString(CultureInfo.InvariantCulture))
-                el.SetAttribute("SortIndex", c.SortIndex.ToString(CultureInfo.InvariantCulture))
-                el.SetAttribute("GroupIndex", c.GroupIndex.ToString(CultureInfo.InvariantCulture))
-                root.AppendChild(el)
-            Next
-            doc.Save(stream)
-        End Sub
-
-        Public Sub RestoreLayoutFromXml(filePath As String)
-            If Not IO.File.Exists(filePath) Then Return
-            Using s As New IO.FileStream(filePath, IO.FileMode.Open, IO.FileAccess.Read)
-                RestoreLayoutFromStream(s)
-            End Using
-        End Sub
-
-        Public Sub RestoreLayoutFromStream(stream As IO.Stream)
-            Dim doc As New Xml.XmlDocument()
-            doc.Load(stream)
-            BeginUpdate()
-            Try
-                Dim order As New List(Of KeyValuePair(Of Integer, GridColumn))
-                For Each el As Xml.XmlElement In doc.DocumentElement.SelectNodes("Column")
-                    Dim c As GridColumn = Columns.ColumnByName(el.GetAttribute("Name"))
-                    If c Is Nothing Then c = Columns.ColumnByFieldName(el.GetAttribute("FieldName"))
-                    If c Is Nothing Then Continue For
-                    c.Width = Integer.Parse(el.GetAttribute("Width"), CultureInfo.InvariantCulture)
-                    c.SortIndex = Integer.Parse(el.GetAttribute("SortIndex"), CultureInfo.InvariantCulture)
-                    c.SortOrder = CType(Integer.Parse(el.GetAttribute("SortOrder"), CultureInfo.InvariantCulture), ColumnSortOrder)
-                    c.GroupIndex = Integer.Parse(el.GetAttribute("GroupIndex"), CultureInfo.InvariantCulture)
-                    order.Add(New KeyValuePair(Of Integer, GridColumn)(Integer.Parse(el.GetAttribute("VisibleIndex"), CultureInfo.InvariantCulture), c))
-                Next
-                m_visibleCols.Clear()
-                For Each p As KeyValuePair(Of Integer, GridColumn) In order.Where(Function(x) x.Key >= 0).OrderBy(Function(x) x.Key)
-                    m_visibleCols.Add(p.Value)
-                Next
-                ActiveFilter.m_text = doc.DocumentElement.GetAttribute("Filter")
-            Finally
-                EndUpdate()
-            End Try
-            ApplySortFilter()
-        End Sub
-
-        Public Sub SaveLayoutToRegistry(path As String)
-            Dim file As String = RegistryFile(path)
-            IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(file))
-            SaveLayoutToXml(file)
-        End Sub
-
-        Public Sub RestoreLayoutFromRegistry(path As String)
-            RestoreLayoutFromXml(RegistryFile(path))
-        End Sub
-
-        ' Layouts "saved to the registry" go to a file under the user's application data.
-        Private Shared Function RegistryFile(path As String) As String
-            Dim safe As String = Regex.Replace(path, "[^A-Za-z0-9_.-]+", "_")
-            Return IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "Welvotro", "Layouts", safe & ".xml")
-        End Function
-
-#End Region
 
     End Class
 

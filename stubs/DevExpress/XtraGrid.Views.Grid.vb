@@ -31,12 +31,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
         EditFormInplaceHideCurrentRow = 4
     End Enum
 
-    Public Enum NewItemRowPosition
-        None = 0
-        Top = 1
-        Bottom = 2
-    End Enum
-
     Public Enum GridMenuType
         User = 0
         Summary = 1
@@ -44,12 +38,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Group = 3
         Row = 4
         AutoFilter = 5
-    End Enum
-
-    Public Enum GroupFooterShowMode
-        Hidden = 0
-        VisibleIfExpanded = 1
-        VisibleAlways = 2
     End Enum
 
     Partial Public Class GridOptionsView
@@ -64,118 +52,49 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Public Property ShowIndicator As Boolean = True
         Public Property ShowPreview As Boolean
         Public Property ShowQuickCustomizeButton As Boolean = True
-        Public Property ShowColumnHeaders As Boolean = True
-        Public Property ShowHorizontalLines As DefaultBoolean = DefaultBoolean.Default
-        Public Property ShowVerticalLines As DefaultBoolean = DefaultBoolean.Default
-        Public Property ShowDetailButtons As Boolean = True
-        Public Property EnableAppearanceEvenRow As Boolean
-        Public Property EnableAppearanceOddRow As Boolean
-        Public Property NewItemRowPosition As NewItemRowPosition
-        Public Property GroupFooterShowMode As GroupFooterShowMode
         Public Property AutoWidth As Boolean
-        Public Property ShowBands As Boolean = True
-        Public Property ShowEmptyPriorityColumns As Boolean
     End Class
 
     Partial Public Class GridOptionsBehavior
         Inherits ColumnViewOptionsBehavior
         Public Property EditingMode As GridEditingMode
         Public Property AutoExpandAllGroups As Boolean
-        Public Property AllowFixedGroups As DefaultBoolean = DefaultBoolean.Default
         Public Property AutoHorzWidth As Boolean
         Public Property FieldAutoHeight As Boolean
-        Public Property AllowPartialGroups As DefaultBoolean = DefaultBoolean.Default
     End Class
 
     Partial Public Class GridOptionsSelection
         Inherits ColumnViewOptionsSelection
         Public Property MultiSelectMode As GridMultiSelectMode
         Public Property ShowCheckBoxSelectorInColumnHeader As DefaultBoolean = DefaultBoolean.Default
-        Public Property ShowCheckBoxSelectorInGroupRow As DefaultBoolean = DefaultBoolean.Default
         Public Property CheckBoxSelectorColumnWidth As Integer
         Public Property KeepSelectedOnClick As Boolean = True
-        Public Property UseIndicatorForSelection As Boolean = True
-        Public Property ResetSelectionClickOutsideCheckboxSelector As Boolean
     End Class
 
     Partial Public Class GridOptionsNavigation
         Public Property EnterMoveNextColumn As Boolean
         Public Property UseTabKey As Boolean = True
-        Public Property AutoMoveRowFocus As Boolean = True
-        Public Property AutoFocusNewRow As Boolean
-        Public Property UseOfficePageNavigation As Boolean = True
     End Class
 
     Partial Public Class GridOptionsCustomization
         Public Property AllowSort As Boolean = True
         Public Property AllowColumnMoving As Boolean = True
-        Public Property AllowColumnResizing As Boolean = True
         Public Property AllowBandMoving As Boolean = True
-        Public Property AllowBandResizing As Boolean = True
         Public Property AllowQuickHideColumns As Boolean = True
         Public Property AllowGroup As Boolean = True
         Public Property AllowFilter As Boolean = True
-        Public Property AllowRowSizing As Boolean
-        Public Property AllowChangeColumnParent As Boolean
-        Public Property AllowChangeBandParent As Boolean
-        Public Property ShowBandsInCustomizationForm As Boolean = True
-    End Class
-
-    Partial Public Class GridOptionsMenu
-        Public Property EnableColumnMenu As Boolean = True
-        Public Property EnableFooterMenu As Boolean = True
-        Public Property EnableGroupPanelMenu As Boolean = True
-        Public Property ShowAutoFilterRowItem As Boolean = True
-        Public Property ShowGroupSummaryEditorItem As Boolean
     End Class
 
     Partial Public Class GridOptionsEditForm
         Public Property PopupEditFormWidth As Integer = 500
-        Public Property ShowOnDoubleClick As DefaultBoolean = DefaultBoolean.Default
-        Public Property ShowOnEnterKey As DefaultBoolean = DefaultBoolean.Default
-    End Class
-
-    Partial Public Class GridOptionsPrint
-        Public Property AutoWidth As Boolean = True
-        Public Property PrintHeader As Boolean = True
-        Public Property PrintFooter As Boolean = True
-        Public Property ExpandAllDetails As Boolean
-        Public Property PrintDetails As Boolean
-    End Class
-
-    Partial Public Class GridOptionsDetail
-        Public Property EnableMasterViewMode As Boolean = True
-        Public Property ShowDetailTabs As Boolean = True
-        Public Property AllowZoomDetail As Boolean = True
-        Public Property SmartDetailExpand As Boolean = True
-    End Class
-
-    Partial Public Class GridOptionsClipboard
-        Public Property AllowCopy As DefaultBoolean = DefaultBoolean.Default
-        Public Property CopyColumnHeaders As DefaultBoolean = DefaultBoolean.Default
     End Class
 
     Partial Public Class GridViewAppearances
         Public ReadOnly Property Row As New AppearanceObject
-        Public ReadOnly Property FocusedRow As New AppearanceObject
-        Public ReadOnly Property FocusedCell As New AppearanceObject
         Public ReadOnly Property SelectedRow As New AppearanceObject
-        Public ReadOnly Property HideSelectionRow As New AppearanceObject
-        Public ReadOnly Property HeaderPanel As New AppearanceObject
-        Public ReadOnly Property FooterPanel As New AppearanceObject
-        Public ReadOnly Property GroupPanel As New AppearanceObject
-        Public ReadOnly Property GroupRow As New AppearanceObject
-        Public ReadOnly Property GroupFooter As New AppearanceObject
-        Public ReadOnly Property EvenRow As New AppearanceObject
-        Public ReadOnly Property OddRow As New AppearanceObject
         Public ReadOnly Property ViewCaption As New AppearanceObject
         Public ReadOnly Property Empty As New AppearanceObject
         Public ReadOnly Property Preview As New AppearanceObject
-        Public ReadOnly Property BandPanel As New AppearanceObject
-        Public ReadOnly Property HeaderPanelBackground As New AppearanceObject
-        Public ReadOnly Property TopNewRow As New AppearanceObject
-        Public ReadOnly Property FilterPanel As New AppearanceObject
-        Public ReadOnly Property DetailTip As New AppearanceObject
     End Class
 
     Partial Public Class GridView
@@ -185,26 +104,15 @@ Namespace DevExpress.XtraGrid.Views.Grid
 
         Public ReadOnly Property OptionsNavigation As New GridOptionsNavigation
         Public ReadOnly Property OptionsCustomization As New GridOptionsCustomization
-        Public ReadOnly Property OptionsMenu As New GridOptionsMenu
         Public ReadOnly Property OptionsEditForm As New GridOptionsEditForm
-        Public ReadOnly Property OptionsPrint As New GridOptionsPrint
-        Public ReadOnly Property OptionsDetail As New GridOptionsDetail
-        Public ReadOnly Property OptionsClipboard As New GridOptionsClipboard
         Public ReadOnly Property Appearance As New GridViewAppearances
-        Public ReadOnly Property AppearancePrint As New GridViewAppearances
         Public ReadOnly Property GroupSummary As GridGroupSummaryItemCollection
         Public Property FocusRectStyle As DrawFocusRectStyle = DrawFocusRectStyle.CellFocus
         Public Property HorzScrollVisibility As ScrollVisibility = ScrollVisibility.Auto
         Public Property VertScrollVisibility As ScrollVisibility = ScrollVisibility.Auto
         Public Property GroupPanelText As String = ""
-        Public Property GroupFormat As String = ""
-        Public Property PreviewFieldName As String = ""
         Public Property RowHeight As Integer = -1
-        Public Property ColumnPanelRowHeight As Integer = -1
         Public Property FooterPanelHeight As Integer = -1
-        Public Property LevelIndent As Integer = -1
-        Public Property PreviewIndent As Integer = -1
-        Public Property ScrollStyle As Integer
 
         Public Event RowCellClick As RowCellClickEventHandler
         Public Event RowClick As RowClickEventHandler
@@ -217,11 +125,8 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Public Event CalcRowHeight As RowHeightEventHandler
         Public Event PopupMenuShowing As PopupMenuShowingEventHandler
         Public Event CustomRowCellEdit As CustomRowCellEditEventHandler
-        Public Event CustomRowCellEditForEditing As CustomRowCellEditEventHandler
         Public Event MasterRowExpanded As CustomMasterRowEventHandler
-        Public Event MasterRowCollapsed As CustomMasterRowEventHandler
         Public Event LeftCoordChanged As EventHandler
-        Public Event TopRowChanged As EventHandler
 
         Public Sub New()
             Me.New(Nothing)
@@ -288,54 +193,8 @@ Namespace DevExpress.XtraGrid.Views.Grid
             End Set
         End Property
 
-        Public Property TopRowIndex As Integer
-            Get
-                If IsShown Then Return Math.Max(0, Dgv.FirstDisplayedScrollingRowIndex)
-                Return 0
-            End Get
-            Set(value As Integer)
-                If IsShown AndAlso value >= 0 AndAlso value < Dgv.Rows.Count Then
-                    Try
-                        Dgv.FirstDisplayedScrollingRowIndex = value
-                    Catch ex As Exception
-                    End Try
-                End If
-            End Set
-        End Property
-
-        Public Sub MakeRowVisible(rowHandle As Integer)
-            If IsShown AndAlso rowHandle >= 0 AndAlso rowHandle < Dgv.Rows.Count AndAlso Not Dgv.Rows(rowHandle).Displayed Then TopRowIndex = rowHandle
-        End Sub
-
-        Public Sub MakeRowVisible(rowHandle As Integer, invalidate As Boolean)
-            MakeRowVisible(rowHandle)
-        End Sub
-
-        Public Function GetVisibleIndex(rowHandle As Integer) As Integer
-            Return If(IsValidRowHandle(rowHandle), rowHandle, -1)
-        End Function
-
-        Public Function GetVisibleRowHandle(visibleIndex As Integer) As Integer
-            Return If(IsValidRowHandle(visibleIndex), visibleIndex, GridControl.InvalidRowHandle)
-        End Function
-
         ' Groups are shown as sorted rows: expanding and collapsing have nothing to do.
         Public Sub ExpandAllGroups()
-        End Sub
-
-        Public Sub CollapseAllGroups()
-        End Sub
-
-        Public Sub ExpandGroupRow(rowHandle As Integer)
-        End Sub
-
-        Public Sub CollapseGroupRow(rowHandle As Integer)
-        End Sub
-
-        Public Sub ExpandMasterRow(rowHandle As Integer)
-        End Sub
-
-        Public Sub CollapseAllDetails()
         End Sub
 
         Public Function GetDetailView(rowHandle As Integer, relationIndex As Integer) As BaseView
@@ -346,33 +205,12 @@ Namespace DevExpress.XtraGrid.Views.Grid
             If IsShown Then Dgv.Invalidate()
         End Sub
 
-        Public Sub InvalidateFooter()
-            Invalidate()
-        End Sub
-
-        Public Sub ShowCustomization()
-        End Sub
-
-        Public Sub HideCustomization()
-        End Sub
-
-        Public Sub ShowFilterEditor(column As GridColumn)
-        End Sub
-
-        Public Sub CopyToClipboard()
-            If IsShown Then
-                Dim o As DataObject = Dgv.GetClipboardContent()
-                If o IsNot Nothing Then Clipboard.SetDataObject(o)
-            End If
-        End Sub
-
         ' What lies under a point of the grid control: row, column, header or nothing.
         Public Function CalcHitInfo(pt As Point) As GridHitInfo
             Dim hi As New GridHitInfo()
             If Not IsShown Then Return hi
             Dim p As Point = Dgv.PointToClient(GridControl.PointToScreen(pt))
             Dim t As DataGridView.HitTestInfo = Dgv.HitTest(p.X, p.Y)
-            hi.HitPoint = pt
             Dim col As GridColumn = Nothing
             If t.ColumnIndex >= 0 Then col = TryCast(Dgv.Columns(t.ColumnIndex).Tag, GridColumn)
             Select Case t.Type
@@ -414,7 +252,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
             MyBase.ApplyOptions()
             Dim g As DataGridView = Dgv
             Try
-                g.ColumnHeadersVisible = OptionsView.ShowColumnHeaders
                 If IsMainShown Then GridControl.FilterBox.Visible = OptionsView.ShowAutoFilterRow
                 g.RowHeadersVisible = OptionsView.ShowIndicator
                 If m_indicatorWidth >= 4 Then g.RowHeadersWidth = m_indicatorWidth
@@ -425,20 +262,14 @@ Namespace DevExpress.XtraGrid.Views.Grid
                 Else
                     g.SelectionMode = DataGridViewSelectionMode.CellSelect
                 End If
-                Dim bl As IBindingList = TryCast(g.DataSource, IBindingList)
-                g.AllowUserToAddRows = OptionsView.NewItemRowPosition <> NewItemRowPosition.None AndAlso Not g.ReadOnly AndAlso
-                    OptionsBehavior.AllowAddRows <> DefaultBoolean.False AndAlso bl IsNot Nothing AndAlso bl.AllowNew
                 g.AllowUserToOrderColumns = OptionsCustomization.AllowColumnMoving
-                g.AllowUserToResizeColumns = OptionsCustomization.AllowColumnResizing
                 g.AutoSizeColumnsMode = If(OptionsView.ColumnAutoWidth, DataGridViewAutoSizeColumnsMode.Fill, DataGridViewAutoSizeColumnsMode.None)
                 g.AutoSizeRowsMode = If(OptionsView.RowAutoHeight, DataGridViewAutoSizeRowsMode.AllCells, DataGridViewAutoSizeRowsMode.None)
                 g.DefaultCellStyle.WrapMode = If(OptionsView.RowAutoHeight, DataGridViewTriState.True, DataGridViewTriState.False)
                 g.ScrollBars = If(HorzScrollVisibility = ScrollVisibility.Never, ScrollBars.Vertical, ScrollBars.Both)
                 If Appearance.Row.IsFontSet Then g.DefaultCellStyle.Font = Appearance.Row.Font
-                If Appearance.HeaderPanel.IsFontSet Then g.ColumnHeadersDefaultCellStyle.Font = Appearance.HeaderPanel.Font
                 If Not Appearance.Row.GetBackColor().IsEmpty Then g.DefaultCellStyle.BackColor = Appearance.Row.GetBackColor()
                 If Not Appearance.Row.GetForeColor().IsEmpty Then g.DefaultCellStyle.ForeColor = Appearance.Row.GetForeColor()
-                If OptionsView.EnableAppearanceEvenRow AndAlso Not Appearance.EvenRow.GetBackColor().IsEmpty Then g.AlternatingRowsDefaultCellStyle.BackColor = Appearance.EvenRow.GetBackColor()
                 If RowHeight > 0 Then g.RowTemplate.Height = RowHeight
             Catch ex As Exception
             End Try
@@ -539,7 +370,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Friend Overrides Function EditorFor(rowHandle As Integer, column As GridColumn) As DevExpress.XtraEditors.Repository.RepositoryItem
             Dim e As New CustomRowCellEditEventArgs(rowHandle, column, column.ColumnEdit)
             RaiseEvent CustomRowCellEdit(Me, e)
-            RaiseEvent CustomRowCellEditForEditing(Me, e)
             Return e.RepositoryItem
         End Function
     End Class

@@ -39,6 +39,11 @@ Namespace DevExpress.XtraGrid
             Return MyBase.ProcessDataGridViewKey(e)
         End Function
 
+        Protected Overrides Sub OnDoubleClick(e As EventArgs)
+            MyBase.OnDoubleClick(e)
+            Owner.ForwardDoubleClick(e)
+        End Sub
+
         Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
             Owner.RaiseProcessGridKey(e)
             If e.Handled Then Return
@@ -52,6 +57,17 @@ Namespace DevExpress.XtraGrid
 
     Partial Public Class GridControl
         Friend m_shownView As Views.Base.BaseView
+
+        ' A double click on the rows is the grid control's too.
+        Friend Sub ForwardDoubleClick(e As EventArgs)
+            OnDoubleClick(e)
+        End Sub
+
+        ' Focus given to the grid control goes to its rows.
+        Protected Overrides Sub OnGotFocus(e As EventArgs)
+            MyBase.OnGotFocus(e)
+            If Grid.CanFocus Then Grid.Focus()
+        End Sub
 
         Protected Overrides Sub OnHandleCreated(e As EventArgs)
             MyBase.OnHandleCreated(e)
@@ -68,7 +84,6 @@ Namespace DevExpress.XtraGrid.Views.Base
 
         Private m_syncPosted As Boolean
         Private m_hooked As DataGridView
-        Private m_editControl As Control
 
         Friend Overrides Sub Attach()
             If GridControl Is Nothing Then Return
@@ -169,13 +184,17 @@ Namespace DevExpress.XtraGrid.Views.Base
         End Sub
 
         Friend Sub BindGrid()
-            If Not IsShown Then Return
+            If Not IsShown Then
+                If m_retiredDv IsNot Nothing Then m_retiredDv.Dispose() : m_retiredDv = Nothing
+                Return
+            End If
             Dim g As DataGridView = Dgv
             m_syncing = True
             Try
                 If g.IsCurrentCellInEditMode Then g.CancelEdit()
                 g.DataSource = Nothing
                 If m_list IsNot Nothing Then g.DataSource = m_list
+                If m_retiredDv IsNot Nothing Then m_retiredDv.Dispose() : m_retiredDv = Nothing
             Catch ex As Exception
             Finally
                 m_syncing = False
@@ -332,8 +351,6 @@ Namespace DevExpress.XtraGrid.Views.Base
             AddHandler g.CellParsing, AddressOf Grid_CellParsing
             AddHandler g.CellValueChanged, AddressOf Grid_CellValueChanged
             AddHandler g.CellBeginEdit, AddressOf Grid_CellBeginEdit
-            AddHandler g.CellEndEdit, AddressOf Grid_CellEndEdit
-            AddHandler g.EditingControlShowing, AddressOf Grid_EditingControlShowing
             AddHandler g.CellMouseDown, AddressOf Grid_CellMouseDown
             AddHandler g.CellMouseClick, AddressOf Grid_CellMouseClick
             AddHandler g.Scroll, AddressOf Grid_Scroll
@@ -341,21 +358,15 @@ Namespace DevExpress.XtraGrid.Views.Base
             AddHandler g.CellClick, AddressOf Grid_CellClick
             AddHandler g.CurrentCellDirtyStateChanged, AddressOf Grid_DirtyStateChanged
             AddHandler g.SelectionChanged, AddressOf Grid_SelectionChanged
-            AddHandler g.RowValidating, AddressOf Grid_RowValidating
-            AddHandler g.UserAddedRow, AddressOf Grid_UserAddedRow
             AddHandler g.DataError, AddressOf Grid_DataError
             AddHandler g.ColumnWidthChanged, AddressOf Grid_ColumnWidthChanged
             AddHandler g.ColumnDisplayIndexChanged, AddressOf Grid_ColumnDisplayIndexChanged
             AddHandler g.RowPostPaint, AddressOf Grid_RowPostPaint
-            AddHandler g.MouseDown, AddressOf Grid_MouseDown
             AddHandler g.MouseUp, AddressOf Grid_MouseUp
             AddHandler g.MouseMove, AddressOf Grid_MouseMove
             AddHandler g.Click, AddressOf Grid_Click
             AddHandler g.DoubleClick, AddressOf Grid_DoubleClick
-            AddHandler g.KeyUp, AddressOf Grid_KeyUp
-            AddHandler g.KeyPress, AddressOf Grid_KeyPress
             AddHandler g.Enter, AddressOf Grid_Enter
-            AddHandler g.Leave, AddressOf Grid_Leave
             AddHandler g.Sorted, AddressOf Grid_Sorted
         End Sub
 
@@ -370,8 +381,6 @@ Namespace DevExpress.XtraGrid.Views.Base
             RemoveHandler g.CellParsing, AddressOf Grid_CellParsing
             RemoveHandler g.CellValueChanged, AddressOf Grid_CellValueChanged
             RemoveHandler g.CellBeginEdit, AddressOf Grid_CellBeginEdit
-            RemoveHandler g.CellEndEdit, AddressOf Grid_CellEndEdit
-            RemoveHandler g.EditingControlShowing, AddressOf Grid_EditingControlShowing
             RemoveHandler g.CellMouseDown, AddressOf Grid_CellMouseDown
             RemoveHandler g.CellMouseClick, AddressOf Grid_CellMouseClick
             RemoveHandler g.Scroll, AddressOf Grid_Scroll
@@ -379,21 +388,15 @@ Namespace DevExpress.XtraGrid.Views.Base
             RemoveHandler g.CellClick, AddressOf Grid_CellClick
             RemoveHandler g.CurrentCellDirtyStateChanged, AddressOf Grid_DirtyStateChanged
             RemoveHandler g.SelectionChanged, AddressOf Grid_SelectionChanged
-            RemoveHandler g.RowValidating, AddressOf Grid_RowValidating
-            RemoveHandler g.UserAddedRow, AddressOf Grid_UserAddedRow
             RemoveHandler g.DataError, AddressOf Grid_DataError
             RemoveHandler g.ColumnWidthChanged, AddressOf Grid_ColumnWidthChanged
             RemoveHandler g.ColumnDisplayIndexChanged, AddressOf Grid_ColumnDisplayIndexChanged
             RemoveHandler g.RowPostPaint, AddressOf Grid_RowPostPaint
-            RemoveHandler g.MouseDown, AddressOf Grid_MouseDown
             RemoveHandler g.MouseUp, AddressOf Grid_MouseUp
             RemoveHandler g.MouseMove, AddressOf Grid_MouseMove
             RemoveHandler g.Click, AddressOf Grid_Click
             RemoveHandler g.DoubleClick, AddressOf Grid_DoubleClick
-            RemoveHandler g.KeyUp, AddressOf Grid_KeyUp
-            RemoveHandler g.KeyPress, AddressOf Grid_KeyPress
             RemoveHandler g.Enter, AddressOf Grid_Enter
-            RemoveHandler g.Leave, AddressOf Grid_Leave
             RemoveHandler g.Sorted, AddressOf Grid_Sorted
         End Sub
 
@@ -420,11 +423,7 @@ Namespace DevExpress.XtraGrid.Views.Base
                 m_focused = h
                 RaiseFocusedRowChanged(prev, h)
             End If
-            If c IsNot Nothing AndAlso c IsNot m_focusedCol Then
-                Dim prevCol As GridColumn = m_focusedCol
-                m_focusedCol = c
-                RaiseFocusedColumnChanged(prevCol, c)
-            End If
+            If c IsNot Nothing Then m_focusedCol = c
         End Sub
 
         Private Sub Grid_CellFormatting(sender As Object, e As DataGridViewCellFormattingEventArgs)
@@ -553,24 +552,6 @@ Namespace DevExpress.XtraGrid.Views.Base
             End If
         End Sub
 
-        Private Sub Grid_CellEndEdit(sender As Object, e As DataGridViewCellEventArgs)
-            If m_editControl IsNot Nothing Then RemoveHandler m_editControl.TextChanged, AddressOf Editor_TextChanged
-            m_editControl = Nothing
-            RaiseHiddenEditor()
-        End Sub
-
-        Private Sub Grid_EditingControlShowing(sender As Object, e As DataGridViewEditingControlShowingEventArgs)
-            If m_editControl IsNot Nothing Then RemoveHandler m_editControl.TextChanged, AddressOf Editor_TextChanged
-            m_editControl = e.Control
-            AddHandler m_editControl.TextChanged, AddressOf Editor_TextChanged
-            RaiseShownEditor()
-        End Sub
-
-        Private Sub Editor_TextChanged(sender As Object, e As EventArgs)
-            If m_syncing OrElse Dgv Is Nothing OrElse Dgv.CurrentCell Is Nothing Then Return
-            RaiseCellValueChanging(New CellValueChangedEventArgs(HandleAt(Dgv.CurrentCell.RowIndex), ColumnAt(Dgv.CurrentCell.ColumnIndex), CType(sender, Control).Text))
-        End Sub
-
         Private Sub Grid_CellClick(sender As Object, e As DataGridViewCellEventArgs)
             If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Return
             Dim dc As DataGridViewColumn = Dgv.Columns(e.ColumnIndex)
@@ -596,12 +577,12 @@ Namespace DevExpress.XtraGrid.Views.Base
 
         Private Sub Grid_CellMouseClick(sender As Object, e As DataGridViewCellMouseEventArgs)
             If e.RowIndex < 0 Then Return
-            OnRowCellClick(HandleAt(e.RowIndex), ColumnAt(e.ColumnIndex), e.Button, 1, Dgv.PointToClient(Control.MousePosition))
+            OnRowCellClick(HandleAt(e.RowIndex), ColumnAt(e.ColumnIndex), e.Button, 1, GridControl.PointToClient(Control.MousePosition))
         End Sub
 
         Private Sub Grid_CellMouseDoubleClick(sender As Object, e As DataGridViewCellMouseEventArgs)
             If e.RowIndex < 0 Then Return
-            OnRowCellClick(HandleAt(e.RowIndex), ColumnAt(e.ColumnIndex), e.Button, 2, Dgv.PointToClient(Control.MousePosition))
+            OnRowCellClick(HandleAt(e.RowIndex), ColumnAt(e.ColumnIndex), e.Button, 2, GridControl.PointToClient(Control.MousePosition))
         End Sub
 
         ' Clicks on a row's cell: the grid view raises RowCellClick and RowClick.
@@ -615,15 +596,6 @@ Namespace DevExpress.XtraGrid.Views.Base
                 ReadSelectionFromGrid()
             End If
             RaiseSelectionChanged(New DevExpress.Data.SelectionChangedEventArgs(CollectionChangeAction.Refresh, -1))
-        End Sub
-
-        Private Sub Grid_RowValidating(sender As Object, e As DataGridViewCellCancelEventArgs)
-            If m_syncing OrElse e.RowIndex >= RowCount OrElse Not Dgv.IsCurrentRowDirty Then Return
-            If Not ValidateAndEnd(e.RowIndex) Then e.Cancel = True
-        End Sub
-
-        Private Sub Grid_UserAddedRow(sender As Object, e As DataGridViewRowEventArgs)
-            RaiseInitNewRow(Math.Max(0, RowCount - 1))
         End Sub
 
         Private Sub Grid_DataError(sender As Object, e As DataGridViewDataErrorEventArgs)
@@ -681,12 +653,14 @@ Namespace DevExpress.XtraGrid.Views.Base
             Return Nothing
         End Function
 
-        Private Sub Grid_MouseDown(sender As Object, e As MouseEventArgs)
-            OnMouseDown(e)
-        End Sub
+        ' Mouse positions are handed on in the grid control's coordinates, as CalcHitInfo takes them.
+        Private Function ToGrid(e As MouseEventArgs) As MouseEventArgs
+            Dim p As Point = GridControl.PointToClient(Dgv.PointToScreen(e.Location))
+            Return New DevExpress.Utils.DXMouseEventArgs(e.Button, e.Clicks, p.X, p.Y, e.Delta)
+        End Function
 
         Private Sub Grid_MouseUp(sender As Object, e As MouseEventArgs)
-            OnMouseUp(e)
+            OnMouseUp(ToGrid(e))
             If e.Button = MouseButtons.Right Then ShowContextMenu(e.Location)
         End Sub
 
@@ -699,7 +673,7 @@ Namespace DevExpress.XtraGrid.Views.Base
         End Sub
 
         Private Sub Grid_MouseMove(sender As Object, e As MouseEventArgs)
-            OnMouseMove(e)
+            OnMouseMove(ToGrid(e))
         End Sub
 
         Private Sub Grid_Click(sender As Object, e As EventArgs)
@@ -707,16 +681,8 @@ Namespace DevExpress.XtraGrid.Views.Base
         End Sub
 
         Private Sub Grid_DoubleClick(sender As Object, e As EventArgs)
-            Dim p As Point = Dgv.PointToClient(Control.MousePosition)
+            Dim p As Point = GridControl.PointToClient(Control.MousePosition)
             OnDoubleClick(New DevExpress.Utils.DXMouseEventArgs(MouseButtons.Left, 2, p.X, p.Y, 0))
-        End Sub
-
-        Private Sub Grid_KeyUp(sender As Object, e As KeyEventArgs)
-            OnKeyUp(e)
-        End Sub
-
-        Private Sub Grid_KeyPress(sender As Object, e As KeyPressEventArgs)
-            OnKeyPress(e)
         End Sub
 
         Private Sub Grid_Enter(sender As Object, e As EventArgs)
@@ -724,15 +690,7 @@ Namespace DevExpress.XtraGrid.Views.Base
             OnGotFocus(e)
         End Sub
 
-        Private Sub Grid_Leave(sender As Object, e As EventArgs)
-            OnLostFocus(e)
-        End Sub
-
 #End Region
-
-        Friend Sub RaiseFocusedColumnChanged(prev As GridColumn, current As GridColumn)
-            RaiseEvent FocusedColumnChanged(Me, New FocusedColumnChangedEventArgs(prev, current))
-        End Sub
 
     End Class
 

@@ -48,7 +48,6 @@ Namespace DevExpress.XtraGrid.Views.Base
                 m_editors(ri) = ed
                 AddHandler ed.KeyDown, AddressOf Inplace_KeyDown
                 AddHandler ed.Leave, AddressOf Inplace_Leave
-                AddHandler ed.EditValueChanged, AddressOf Inplace_EditValueChanged
             End If
             Dim r As Rectangle = g.GetCellDisplayRectangle(dc.Index, rowIndex, False)
             If r.Width <= 0 OrElse r.Height <= 0 Then
@@ -73,7 +72,6 @@ Namespace DevExpress.XtraGrid.Views.Base
             ed.Visible = True
             ed.BringToFront()
             ed.Focus()
-            RaiseShownEditor()
         End Sub
 
         ' Writes the editor's value into the row when it differs from the cell's.
@@ -99,7 +97,6 @@ Namespace DevExpress.XtraGrid.Views.Base
             Dim hadFocus As Boolean = ed.ContainsFocus
             ed.Visible = False
             If hadFocus AndAlso IsShown Then Dgv.Focus()
-            RaiseHiddenEditor()
         End Sub
 
         Private Sub Inplace_KeyDown(sender As Object, e As KeyEventArgs)
@@ -123,11 +120,6 @@ Namespace DevExpress.XtraGrid.Views.Base
 
         Private Sub Inplace_Leave(sender As Object, e As EventArgs)
             If sender Is m_inplace Then CloseEditor()
-        End Sub
-
-        Private Sub Inplace_EditValueChanged(sender As Object, e As EventArgs)
-            If sender IsNot m_inplace OrElse m_syncing Then Return
-            RaiseCellValueChanging(New CellValueChangedEventArgs(m_inplaceRow, m_inplaceCol, m_inplace.EditValue))
         End Sub
 
     End Class

@@ -1,4 +1,4 @@
-' Stand-in for DevExpress XtraGrid banded, card, tile, layout and explorer views: they show their rows as the grid view does
+' Stand-in for DevExpress XtraGrid banded, card, tile and layout views: they show their rows as the grid view does
 ' (a banded view lists its columns band by band); bands, cards and tiles are kept as settings.
 Imports System.ComponentModel
 Imports System.Drawing
@@ -9,16 +9,6 @@ Imports DevExpress.XtraGrid.Views.Base
 Imports DevExpress.XtraGrid.Views.Grid
 
 Namespace DevExpress.XtraGrid.Views.BandedGrid
-
-    Partial Public Class OptionsBand
-        Public Property AllowMove As Boolean = True
-        Public Property AllowSize As Boolean = True
-        Public Property AllowPress As Boolean = True
-        Public Property AllowHotTrack As Boolean = True
-        Public Property FixedWidth As Boolean
-        Public Property ShowCaption As Boolean = True
-        Public Property ShowInCustomizationForm As Boolean = True
-    End Class
 
     ' A band: a caption over some columns, with child bands.
     Partial Public Class GridBand
@@ -46,9 +36,6 @@ Namespace DevExpress.XtraGrid.Views.BandedGrid
         Public Property AutoFillDown As Boolean
         Public Property Fixed As FixedStyle
         Public Property ToolTip As String = ""
-        Public Property CustomizationCaption As String = ""
-        Public ReadOnly Property AppearanceHeader As New AppearanceObject
-        Public ReadOnly Property OptionsBand As New OptionsBand
         Public ReadOnly Property Columns As BandedGridColumnCollection
         Public ReadOnly Property Children As GridBandCollection
 
@@ -157,12 +144,6 @@ Namespace DevExpress.XtraGrid.Views.BandedGrid
             Next
         End Sub
 
-        Public Function AddBand(caption As String) As GridBand
-            Dim b As New GridBand() With {.Caption = caption}
-            Add(b)
-            Return b
-        End Function
-
         Public Sub MoveTo(newIndex As Integer, band As GridBand)
             Dim i As Integer = IndexOf(band)
             If i < 0 OrElse i = newIndex Then Return
@@ -170,12 +151,6 @@ Namespace DevExpress.XtraGrid.Views.BandedGrid
             MyBase.InsertItem(Math.Min(newIndex, Count), band)
             band.Changed()
         End Sub
-
-        Public ReadOnly Property VisibleBandCount As Integer
-            Get
-                Return Me.Where(Function(b) b.Visible).Count()
-            End Get
-        End Property
 
         Protected Overrides Sub InsertItem(index As Integer, item As GridBand)
             MyBase.InsertItem(index, item)
@@ -280,17 +255,11 @@ Namespace DevExpress.XtraGrid.Views.BandedGrid
         End Sub
     End Class
 
-    Partial Public Class BandedGridOptionsView
-        Inherits GridOptionsView
-    End Class
-
     ' A grid view whose columns sit under bands: shown band by band, a column in a hidden band is hidden.
     Partial Public Class BandedGridView
         Inherits GridView
 
         Public ReadOnly Property Bands As GridBandCollection
-        Public Property BandPanelRowHeight As Integer = -1
-        Public Property MinBandPanelRowCount As Integer = 1
 
         Public Sub New()
             Me.New(Nothing)
@@ -338,7 +307,7 @@ Namespace DevExpress.XtraGrid.Views.BandedGrid
 
         Friend Overrides Function HeaderTextOf(c As GridColumn) As String
             Dim bc As BandedGridColumn = TryCast(c, BandedGridColumn)
-            If bc Is Nothing OrElse bc.OwnerBand Is Nothing OrElse Not OptionsView.ShowBands Then Return c.GetCaption
+            If bc Is Nothing OrElse bc.OwnerBand Is Nothing Then Return c.GetCaption
             Dim parts As New List(Of String)
             Dim b As GridBand = bc.OwnerBand
             While b IsNot Nothing
@@ -346,31 +315,9 @@ Namespace DevExpress.XtraGrid.Views.BandedGrid
                 b = b.ParentBand
             End While
             parts.Add(c.GetCaption)
-            Return String.Join(vbLf, parts)
+            Return String.Join(" / ", parts)
         End Function
 
-        Friend Overrides Sub ApplyOptions()
-            MyBase.ApplyOptions()
-            If Not IsShown Then Return
-            Dgv.ColumnHeadersDefaultCellStyle.WrapMode = DataGridViewTriState.True
-            Dgv.ColumnHeadersHeightSizeMode = DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        End Sub
-
-        Public Function CalcBandHitInfo(pt As Point) As DevExpress.XtraGrid.Views.Grid.ViewInfo.GridHitInfo
-            Return CalcHitInfo(pt)
-        End Function
-    End Class
-
-    Partial Public Class AdvBandedGridView
-        Inherits BandedGridView
-
-        Public Sub New()
-            Me.New(Nothing)
-        End Sub
-
-        Public Sub New(ownerGrid As GridControl)
-            MyBase.New(ownerGrid)
-        End Sub
     End Class
 
 End Namespace
@@ -380,27 +327,19 @@ Namespace DevExpress.XtraGrid.Views.Card
     Partial Public Class CardOptionsView
         Inherits ColumnViewOptionsView
         Public Property ShowQuickCustomizeButton As Boolean = True
-        Public Property ShowCardCaption As Boolean = True
-        Public Property ShowLines As Boolean = True
-        Public Property ShowEmptyFields As Boolean = True
-        Public Property ShowFieldCaptions As Boolean = True
     End Class
 
     Partial Public Class CardViewAppearances
         Public ReadOnly Property Card As New AppearanceObject
         Public ReadOnly Property CardCaption As New AppearanceObject
-        Public ReadOnly Property FieldCaption As New AppearanceObject
         Public ReadOnly Property FieldValue As New AppearanceObject
         Public ReadOnly Property FocusedCardCaption As New AppearanceObject
-        Public ReadOnly Property SelectedCardCaption As New AppearanceObject
-        Public ReadOnly Property EmptySpace As New AppearanceObject
     End Class
 
     Partial Public Class CardOptionsBehavior
         Inherits ColumnViewOptionsBehavior
         Public Property AutoHorzWidth As Boolean
         Public Property FieldAutoHeight As Boolean
-        Public Property AllowExpandCollapse As Boolean = True
     End Class
 
     Public Delegate Sub CardCaptionCustomDrawEventHandler(sender As Object, e As CardCaptionCustomDrawEventArgs)
@@ -419,11 +358,7 @@ Namespace DevExpress.XtraGrid.Views.Card
     Partial Public Class CardView
         Inherits ColumnView
 
-        Public Property CardCaptionFormat As String = ""
         Public Property CardWidth As Integer = 200
-        Public Property MaximumCardColumns As Integer = -1
-        Public Property MaximumCardRows As Integer = -1
-        Public Property FocusedCardTopFieldIndex As Integer
         Public Property VertScrollVisibility As ScrollVisibility = ScrollVisibility.Auto
         Public ReadOnly Property Appearance As New CardViewAppearances
         Public Event CustomDrawCardCaption As CardCaptionCustomDrawEventHandler
@@ -467,20 +402,17 @@ Namespace DevExpress.XtraGrid.Views.Tile
         Public Property TextAlignment As DevExpress.XtraEditors.TileItemContentAlignment
         Public Property ImageAlignment As DevExpress.XtraEditors.TileItemContentAlignment
         Public Property ImageScaleMode As DevExpress.XtraEditors.TileItemImageScaleMode
-        Public Property AnchorElementIndex As Integer = -1
         Public Property RowIndex As Integer
         Public Property ColumnIndex As Integer
         Public Property Width As Integer
         Public Property Height As Integer
         Public Property TextLocation As Point
-        Public Property ImageSize As Size
         Public Property Name As String = ""
         Public ReadOnly Property Appearance As New TileViewElementAppearances
     End Class
 
     Partial Public Class TileViewElementAppearances
         Public ReadOnly Property Normal As New AppearanceObject
-        Public ReadOnly Property Hovered As New AppearanceObject
         Public ReadOnly Property Selected As New AppearanceObject
         Public ReadOnly Property Focused As New AppearanceObject
     End Class
@@ -489,14 +421,9 @@ Namespace DevExpress.XtraGrid.Views.Tile
         Public Property RowCount As Integer
         Public Property ColumnCount As Integer
         Public Property ItemSize As Size = New Size(248, 120)
-        Public Property GroupTextPadding As Padding
         Public Property Padding As Padding
-        Public Property IndentBetweenItems As Integer
-        Public Property IndentBetweenGroups As Integer
         Public Property Orientation As Orientation
         Public Property LayoutMode As Integer
-        Public Property ItemPadding As Padding
-        Public Property HighlightFocusedTileOnGridLoad As Boolean
     End Class
 
     Partial Public Class TileView
@@ -507,7 +434,6 @@ Namespace DevExpress.XtraGrid.Views.Tile
         Public ReadOnly Property TileRows As New List(Of DevExpress.XtraEditors.TableLayout.TableRowDefinition)
         Public ReadOnly Property TileColumns As New List(Of DevExpress.XtraEditors.TableLayout.TableColumnDefinition)
         Public ReadOnly Property TileSpans As New List(Of DevExpress.XtraEditors.TableLayout.TableSpan)
-        Public Property ColumnSet As New TileViewColumns
 
         Public Sub New()
             Me.New(Nothing)
@@ -516,12 +442,6 @@ Namespace DevExpress.XtraGrid.Views.Tile
         Public Sub New(ownerGrid As GridControl)
             MyBase.New(ownerGrid)
         End Sub
-    End Class
-
-    Partial Public Class TileViewColumns
-        Public Property GroupColumn As GridColumn
-        Public Property CheckedColumn As GridColumn
-        Public Property BackgroundImageColumn As GridColumn
     End Class
 
 End Namespace
@@ -531,9 +451,6 @@ Namespace DevExpress.XtraGrid.Views.Layout
     Partial Public Class LayoutView
         Inherits ColumnView
 
-        Public Property CardMinSize As Size
-        Public ReadOnly Property OptionsItemText As New Object
-
         Public Sub New()
             Me.New(Nothing)
         End Sub
@@ -545,18 +462,3 @@ Namespace DevExpress.XtraGrid.Views.Layout
 
 End Namespace
 
-Namespace DevExpress.XtraGrid.Views.WinExplorer
-
-    Partial Public Class WinExplorerView
-        Inherits ColumnView
-
-        Public Sub New()
-            Me.New(Nothing)
-        End Sub
-
-        Public Sub New(ownerGrid As GridControl)
-            MyBase.New(ownerGrid)
-        End Sub
-    End Class
-
-End Namespace

@@ -27,10 +27,7 @@ Namespace DevExpress.XtraGrid
 
         Public ReadOnly Property ViewCollection As New ViewRepository(Me)
         Public ReadOnly Property LevelTree As New GridLevelNode()
-        Public ReadOnly Property RepositoryItems As New DevExpress.XtraEditors.Repository.RepositoryItemCollection()
         Public ReadOnly Property EmbeddedNavigator As New ControlNavigator()
-        Public Property UseEmbeddedNavigator As Boolean
-        Public Property ShowOnlyPredefinedDetails As Boolean
         Public Property ToolTipController As DevExpress.Utils.ToolTipController
         Public ReadOnly Property LookAndFeel As New DevExpress.LookAndFeel.UserLookAndFeel(Me)
 
@@ -155,7 +152,6 @@ Namespace DevExpress.XtraGrid
 
         Protected Overridable Sub RegisterAvailableViewsCore(collection As Registrator.InfoCollection)
             collection.Add(New Registrator.GridInfoRegistrator())
-            collection.Add(New Registrator.BandedGridInfoRegistrator())
         End Sub
 
         Protected Overridable Function CreateDefaultView() As BaseView
@@ -239,24 +235,6 @@ Namespace DevExpress.XtraGrid
             If v IsNot Nothing Then v.ShowPrintPreview()
         End Sub
 
-        Public Sub ShowRibbonPrintPreview()
-            ShowPrintPreview()
-        End Sub
-
-        Public Sub ExportToXlsx(filePath As String)
-            Dim v As ColumnView = TryCast(MainView, ColumnView)
-            If v IsNot Nothing Then v.ExportToXlsx(filePath)
-        End Sub
-
-        Public Sub ExportToXls(filePath As String)
-            Dim v As ColumnView = TryCast(MainView, ColumnView)
-            If v IsNot Nothing Then v.ExportToXls(filePath)
-        End Sub
-
-        Public Sub ExportToPdf(filePath As String)
-            Dim v As ColumnView = TryCast(MainView, ColumnView)
-            If v IsNot Nothing Then v.ExportToPdf(filePath)
-        End Sub
     End Class
 
     ' The views a grid holds (main and detail).
@@ -285,6 +263,7 @@ Namespace DevExpress.XtraGrid
     Partial Public Class ControlNavigator
         Public ReadOnly Property Buttons As New NavigatorButtons()
         Public Property TextStringFormat As String = ""
+        Public Property Margin As Padding
         Public Property Visible As Boolean = True
     End Class
 
@@ -470,20 +449,6 @@ Namespace DevExpress.XtraGrid.Registrator
 
         Public Overrides Function CreateView(grid As GridControl) As BaseView
             Return New DevExpress.XtraGrid.Views.Grid.GridView(grid)
-        End Function
-    End Class
-
-    Partial Public Class BandedGridInfoRegistrator
-        Inherits GridInfoRegistrator
-
-        Public Overrides ReadOnly Property ViewName As String
-            Get
-                Return "BandedGridView"
-            End Get
-        End Property
-
-        Public Overrides Function CreateView(grid As GridControl) As BaseView
-            Return New DevExpress.XtraGrid.Views.BandedGrid.BandedGridView(grid)
         End Function
     End Class
 

@@ -31,65 +31,36 @@ Namespace DevExpress.XtraTreeList
     Partial Public Class TreeListOptionsDragAndDrop
         Public Property DragNodesMode As DragNodesMode = DragNodesMode.None
         Public Property DropNodesMode As DropNodesMode
-        Public Property AcceptOuterNodes As Boolean
     End Class
 
     Partial Public Class TreeListOptionsView
         Public Property AutoWidth As Boolean = True
         Public Property ShowIndicator As Boolean = True
-        Public Property ShowColumns As Boolean = True
-        Public Property ShowHorzLines As Boolean = True
-        Public Property ShowVertLines As Boolean = True
-        Public Property ShowCheckBoxes As Boolean
-        Public Property ShowRoot As Boolean = True
         Public Property ShowAutoFilterRow As Boolean
-        Public Property EnableAppearanceEvenRow As Boolean
-        Public Property EnableAppearanceOddRow As Boolean
     End Class
 
     Partial Public Class TreeListOptionsBehavior
         Public Property Editable As Boolean = True
         Public Property [ReadOnly] As Boolean
-        Public Property PopulateServiceColumns As Boolean
         Public Property AutoPopulateColumns As Boolean = True
-        Public Property EnableFiltering As Boolean
     End Class
 
     Partial Public Class TreeListOptionsSelection
         Public Property MultiSelect As Boolean
         Public Property MultiSelectMode As TreeListMultiSelectMode
         Public Property EnableAppearanceFocusedCell As Boolean = True
-        Public Property EnableAppearanceFocusedRow As Boolean = True
         Public Property KeepSelectedOnClick As Boolean = True
     End Class
 
     Partial Public Class TreeListOptionsCustomization
         Public Property AllowSort As Boolean = True
         Public Property AllowColumnMoving As Boolean = True
-        Public Property AllowColumnResizing As Boolean = True
         Public Property AllowFilter As Boolean = True
     End Class
 
     Partial Public Class TreeListAppearanceCollection
         Public ReadOnly Property Row As New AppearanceObject
-        Public ReadOnly Property FocusedRow As New AppearanceObject
-        Public ReadOnly Property FocusedCell As New AppearanceObject
-        Public ReadOnly Property HeaderPanel As New AppearanceObject
         Public ReadOnly Property SelectedRow As New AppearanceObject
-        Public ReadOnly Property EvenRow As New AppearanceObject
-        Public ReadOnly Property OddRow As New AppearanceObject
-    End Class
-
-    Public Delegate Sub FocusedNodeChangedEventHandler(sender As Object, e As FocusedNodeChangedEventArgs)
-
-    Public Class FocusedNodeChangedEventArgs
-        Inherits EventArgs
-        Public Sub New(oldNode As TreeListNode, node As TreeListNode)
-            Me.OldNode = oldNode
-            Me.Node = node
-        End Sub
-        Public ReadOnly Property OldNode As TreeListNode
-        Public ReadOnly Property Node As TreeListNode
     End Class
 
     Partial Public Class TreeList
@@ -104,7 +75,6 @@ Namespace DevExpress.XtraTreeList
 
         Public Property KeyFieldName As String = "ID"
         Public Property ParentFieldName As String = "ParentID"
-        Public Property RootValue As Object
         Public Property DataMember As String = ""
         Public ReadOnly Property Columns As TreeListColumnCollection
         Public Shadows ReadOnly Property Nodes As New TreeListNodes(Nothing)
@@ -114,7 +84,6 @@ Namespace DevExpress.XtraTreeList
         Public ReadOnly Property OptionsSelection As New TreeListOptionsSelection
         Public ReadOnly Property OptionsCustomization As New TreeListOptionsCustomization
         Public ReadOnly Property Appearance As New TreeListAppearanceCollection
-        Public Event FocusedNodeChanged As FocusedNodeChangedEventHandler
 
         Public Sub New()
             Columns = New TreeListColumnCollection(Me)
@@ -143,10 +112,9 @@ Namespace DevExpress.XtraTreeList
                 If TypeOf src Is DataTable Then src = CType(src, DataTable).DefaultView
                 m_list = If(TypeOf src Is IListSource, CType(src, IListSource).GetList(), TryCast(src, IList))
                 m_props = If(m_list Is Nothing, Nothing, ListBindingHelper.GetListItemProperties(m_list))
-                If OptionsBehavior.AutoPopulateColumns AndAlso m_props IsNot Nothing Then
-                    Columns.Clear()
+                If OptionsBehavior.AutoPopulateColumns AndAlso m_props IsNot Nothing AndAlso Columns.Count = 0 Then
                     For Each pd As PropertyDescriptor In m_props
-                        If Not OptionsBehavior.PopulateServiceColumns AndAlso (String.Equals(pd.Name, KeyFieldName, StringComparison.OrdinalIgnoreCase) OrElse String.Equals(pd.Name, ParentFieldName, StringComparison.OrdinalIgnoreCase)) Then Continue For
+                        If (String.Equals(pd.Name, KeyFieldName, StringComparison.OrdinalIgnoreCase) OrElse String.Equals(pd.Name, ParentFieldName, StringComparison.OrdinalIgnoreCase)) Then Continue For
                         Columns.AddField(pd.Name).Visible = True
                     Next
                 End If
@@ -266,11 +234,6 @@ Namespace DevExpress.XtraTreeList
             Return AllNodes().FirstOrDefault(Function(n) KeyText(n.GetValue(KeyFieldName)) = k)
         End Function
 
-        Public Function FindNodeByFieldValue(fieldName As String, value As Object) As TreeListNode
-            Dim k As String = KeyText(value)
-            Return AllNodes().FirstOrDefault(Function(n) KeyText(n.GetValue(fieldName)) = k)
-        End Function
-
         Public Property FocusedNode As TreeListNode
             Get
                 Return m_focused
@@ -289,7 +252,6 @@ Namespace DevExpress.XtraTreeList
         ' The focused node's row becomes the source's current row, as the bound editors follow it.
         Private Sub SetFocused(n As TreeListNode)
             If n Is m_focused Then Return
-            Dim old As TreeListNode = m_focused
             m_focused = n
             If n IsNot Nothing AndAlso m_dataSource IsNot Nothing Then
                 Try
@@ -305,7 +267,6 @@ Namespace DevExpress.XtraTreeList
                 Catch ex As Exception
                 End Try
             End If
-            RaiseEvent FocusedNodeChanged(Me, New FocusedNodeChangedEventArgs(old, n))
         End Sub
 
         Public Sub ExpandAll()
@@ -422,16 +383,6 @@ Namespace DevExpress.XtraTreeList.Nodes
             End Get
         End Property
 
-        Public Property Expanded As Boolean
-            Get
-                Return View IsNot Nothing AndAlso View.IsExpanded
-            End Get
-            Set(value As Boolean)
-                If View Is Nothing Then Return
-                If value Then View.Expand() Else View.Collapse()
-            End Set
-        End Property
-
         Public Sub ExpandAll()
             If View IsNot Nothing Then View.ExpandAll()
         End Sub
@@ -469,18 +420,6 @@ Namespace DevExpress.XtraTreeList.Nodes
         Default Public ReadOnly Property Item(index As Integer) As TreeListNode
             Get
                 Return m_items(index)
-            End Get
-        End Property
-
-        Public ReadOnly Property FirstNode As TreeListNode
-            Get
-                Return If(m_items.Count > 0, m_items(0), Nothing)
-            End Get
-        End Property
-
-        Public ReadOnly Property LastNode As TreeListNode
-            Get
-                Return If(m_items.Count > 0, m_items(m_items.Count - 1), Nothing)
             End Get
         End Property
 
@@ -536,7 +475,6 @@ Namespace DevExpress.XtraTreeList.Columns
         Public ReadOnly Property Format As New FormatInfo
         Public ReadOnly Property OptionsColumn As New TreeListOptionsColumn
         Public ReadOnly Property AppearanceCell As New AppearanceObject
-        Public ReadOnly Property AppearanceHeader As New AppearanceObject
 
         Public Property Caption As String
             Get
@@ -565,12 +503,6 @@ Namespace DevExpress.XtraTreeList.Columns
             If m_tree Is Nothing Then Return 0
             Return m_tree.Columns.Where(Function(c) c IsNot Me AndAlso c.Visible).Select(Function(c) c.VisibleIndex).DefaultIfEmpty(-1).Max() + 1
         End Function
-
-        Public ReadOnly Property AbsoluteIndex As Integer
-            Get
-                Return If(m_tree Is Nothing, -1, m_tree.Columns.IndexOf(Me))
-            End Get
-        End Property
 
         Public Sub BestFit()
         End Sub

@@ -26,5 +26,35 @@ Namespace My.Resources
             End Get
         End Property
 
+        Friend ReadOnly Property Excel() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("Excel", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property Left_16x16() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("Left_16x16", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property Notes2() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("Notes2", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property right_16x16() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("right_16x16", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property up2_16x16() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("up2_16x16", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
     End Module
 End Namespace

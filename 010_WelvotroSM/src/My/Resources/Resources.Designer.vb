@@ -26,6 +26,12 @@ Namespace My.Resources
             End Get
         End Property
 
+        Friend ReadOnly Property apply_16x16() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("apply_16x16", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
         Friend ReadOnly Property barcode2_16x16() As System.Drawing.Bitmap
             Get
                 Return CType(ResourceManager.GetObject("barcode2_16x16", resourceCulture), System.Drawing.Bitmap)
@@ -74,6 +80,12 @@ Namespace My.Resources
             End Get
         End Property
 
+        Friend ReadOnly Property next_16x16() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("next_16x16", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
         Friend ReadOnly Property Notes2() As System.Drawing.Bitmap
             Get
                 Return CType(ResourceManager.GetObject("Notes2", resourceCulture), System.Drawing.Bitmap)
@@ -89,6 +101,12 @@ Namespace My.Resources
         Friend ReadOnly Property pie_16x16() As System.Drawing.Bitmap
             Get
                 Return CType(ResourceManager.GetObject("pie_16x16", resourceCulture), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        Friend ReadOnly Property prev_16x16() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("prev_16x16", resourceCulture), System.Drawing.Bitmap)
             End Get
         End Property
 

@@ -1,0 +1,154 @@
+Option Compare Text
+Imports Welvotro.Libs
+Imports Welvotro.AP
+
+''' <summary>
+''' Sales by product: quantity and amount sold in the period, with the material cost of the
+''' norm lines against each product.
+''' </summary>
+Public Class WM_rptProductWS
+    Private Property DataDetail As New DataTable
+    Public Property ParaFR As New JS_ParaFR
+    Private Sub IniGrid()
+        dgcGrid.Dock = DockStyle.Fill
+        With New JS_BandLayout
+            .GridID = MenuAllow.MenuID
+            .BandGrid = dgbGrid
+            .Layout()
+        End With
+        With dgbGrid
+            ' Columns are generated from the data only when the saved band layout gave none.
+            .OptionsBehavior.AutoPopulateColumns = IIf(dgbGrid.Columns.Count <= 0, True, False)
+            .OptionsBehavior.ReadOnly = True
+        End With
+    End Sub
+    Private Sub Print(ByVal _iReturn As Byte)
+        ' Every selector must pass DataSave before ParaFR is filled; the first failure stops the run.
+        If Not AP_Branch1.DataSave Then Exit Sub
+        If Not AP_ObjListed1.DataSave Then Exit Sub
+        If Not AP_Staff1.DataSave Then Exit Sub
+        If Not AP_ItemGrpListed1.DataSave Then Exit Sub
+        If Not AP_ProductListed1.DataSave Then Exit Sub
+        With ParaFR
+            .MenuID = MenuAllow.MenuID
+            .ReportID = MenuAllow.MenuID
+            .Date1 = AP_PeriodDate1.Date1
+            .Date2 = AP_PeriodDate1.Date2
+            .PeriodID1 = AP_PeriodDate1.PeriodID1
+            .PeriodID2 = AP_PeriodDate1.PeriodID2
+            .BranchID = AP_Branch1.Text
+            .ObjectID = AP_ObjListed1.Text
+            .StaffID = AP_Staff1.Text
+            .ItemGrpID = AP_ItemGrpListed1.Text
+            .ProductID = AP_ProductListed1.Text
+            .IsBranch = AP_Branch1.IsBranch
+            ' Only the grid view (2) asks the procedure to return rows; print and pivot read its table.
+            .IsReturn = (_iReturn = 2)
+            .CanPrt = MenuAllow.IsPrt
+            .iData = 1
+            .OptionText = AP_Branch1.TextSelected & AP_ObjListed1.TextSelected & AP_Staff1.TextSelected & AP_ItemGrpListed1.TextSelected & AP_ProductListed1.TextSelected
+        End With
+        DataDetail = New DataTable
+        If Not RunSP() Then Exit Sub
+        Select Case _iReturn
+            Case 2
+                dgcGrid.DataSource = DataDetail
+                dgbGrid.ExpandAllGroups()
+                tabGrid.SelectedTabPage = pageGrid
+                ' The options panel hides only when rows came back.
+                If dgbGrid.RowCount > 0 Then
+                    DockPanel1.Visibility = DevExpress.XtraBars.Docking.DockVisibility.AutoHide
+                End If
+            Case 3
+                Dim Pivot As New FR.FR_clsPivot
+                With Pivot
+                    .MenuID = MenuAllow.MenuID
+                    .PivotTitle = Text
+                    .PivotFile = Replace(Me.Name, "_frm", "_rpt")
+                    .Date1 = ParaFR.Date1
+                    .Date2 = ParaFR.Date2
+                    ' The procedure fills this table under the same JS_OutputName that RunSP passes.
+                    .PivotStr = "SELECT * FROM [z" & JS_Common.JS_OutputName & "_WM_tmpProductWS2]"
+                End With
+                FR.FR_MenuFR.PivotShow(Pivot)
+            Case Else
+                FR.FR_MenuFR.ReportShow(ParaFR)
+        End Select
+    End Sub
+    ''' <summary>
+    ''' Returns False when the call throws or gives no table; Print then shows nothing.
+    ''' </summary>
+    Public Function RunSP() As Boolean
+        RunSP = False
+        Try
+            With JS_Common.JS_SVR
+                .SqlCmdType = CommandType.StoredProcedure
+                .SqlText = "WM_rptProductWS"
+                .SqlParaClear()
+                .SqlParaAdd("@SessionID", ParaFR.SessionID)
+                .SqlParaAdd("@Date1", ParaFR.Date1)
+                .SqlParaAdd("@Date2", ParaFR.Date2)
+                .SqlParaAdd("@ObjectID", ParaFR.ObjectID)
+                .SqlParaAdd("@StaffID", ParaFR.StaffID)
+                .SqlParaAdd("@ItemGrpID", ParaFR.ItemGrpID)
+                .SqlParaAdd("@ProductID", ParaFR.ProductID)
+                .SqlParaAdd("@IsBranch", ParaFR.IsBranch)
+                .SqlParaAdd("@IsReturn", ParaFR.IsReturn)
+                .SqlParaAdd("@OutputName", JS_Common.JS_OutputName)
+                DataDetail = .ReturnDataTable
+            End With
+            If DataDetail IsNot Nothing Then RunSP = True
+        Catch ex As Exception
+        End Try
+    End Function
+    Private Sub Me_Load(sender As Object, e As EventArgs) Handles Me.Load
+        ' Every selector shares ParaFR's SessionID, so the procedure reads their picks under it.
+        With AP_Branch1
+            .Listed.SessionID = ParaFR.SessionID
+            .Listed.MenuID = MenuAllow.MenuID
+            .Listed.ListID = "ADB"
+            .Listed.FilterID = "ADB"
+        End With
+        With AP_ObjListed1
+            .Listed.SessionID = ParaFR.SessionID
+            .Listed.MenuID = MenuAllow.MenuID
+            .Listed.ListID = "CLO"
+            .Listed.FilterID = "CLO"
+            .Listed.Except = "((IsLocked=0) AND (IsCustomer=1))"
+        End With
+        With AP_Staff1
+            .Listed.SessionID = ParaFR.SessionID
+            .Listed.MenuID = MenuAllow.MenuID
+            .Listed.ListID = "CLOE"
+            .Listed.FilterID = "CLO"
+            .Listed.Except = "(IsEmployee=1)"
+        End With
+        With AP_ItemGrpListed1
+            .Listed.SessionID = ParaFR.SessionID
+            .Listed.MenuID = MenuAllow.MenuID
+            .Listed.ListID = "CLIG"
+            .Listed.FilterID = "CLIG"
+        End With
+        With AP_ProductListed1
+            .Listed.SessionID = ParaFR.SessionID
+            .Listed.MenuID = MenuAllow.MenuID
+            .Listed.ListID = "CLI"
+            .Listed.FilterID = "CLI"
+            .Listed.Except = "((IsLocked=0) AND (iItem IN (7,8)))"
+        End With
+        AP_PeriodDate1.DataLoad()
+        IniGrid()
+        AddHandler JS_PrintBar1.ClickPrint, AddressOf ClickPrint
+        AddHandler JS_PrintBar1.ClickGrid, AddressOf ClickGrid
+        AddHandler JS_PrintBar1.ClickPivot, AddressOf ClickPivot
+    End Sub
+    Private Sub ClickPrint(ByVal sender As Object, ByVal e As EventArgs)
+        Print(1)
+    End Sub
+    Private Sub ClickGrid(ByVal sender As Object, ByVal e As EventArgs)
+        Print(2)
+    End Sub
+    Private Sub ClickPivot(ByVal sender As Object, ByVal e As EventArgs)
+        Print(3)
+    End Sub
+End Class

@@ -1,0 +1,53 @@
+-- HA reports on the payment batches: each writes z<OutputName>_<its name> and returns the rows when IsReturn.
+
+DELIMITER //
+
+-- HA77: employees who quit between the dates, with what the HA payment batches of those periods paid them.
+CREATE PROCEDURE HA_rptPaymentD(IN SessionID VARCHAR(20), IN PeriodID VARCHAR(10), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(50),
+    IN EmpID VARCHAR(20), IN iReport TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN UserID VARCHAR(20), IN OutputName VARCHAR(100))
+BEGIN
+    CALL HR_spEmpList_OnDate(Date2);
+    DROP TEMPORARY TABLE IF EXISTS HR_tmpOut;
+    CREATE TEMPORARY TABLE HR_tmpOut AS
+    SELECT e.BranchID3 AS BranchID, e.DepartID3 AS DepartID, e.DepartName, e.EmpID, e.EmpName, e.EnterDate, q.Date1 AS QuitDate,
+           q.QuitID, q.DecisionNo, q.Remark1,
+           (SELECT IFNULL(SUM(d.PayAmt), 0) FROM HA_tblPaymentDetail d JOIN HA_tblPayment p ON p.MRowID = d.MRowID
+              JOIN AD_tblPeriodList l ON l.PeriodID = p.PeriodID
+             WHERE d.SessionID = '' AND d.EmpRowID = e.EmpRowID AND l.Date2 >= Date1 AND l.Date1 <= Date2) AS PayAmt,
+           (SELECT IFNULL(SUM(d.BankFee), 0) FROM HA_tblPaymentDetail d JOIN HA_tblPayment p ON p.MRowID = d.MRowID
+              JOIN AD_tblPeriodList l ON l.PeriodID = p.PeriodID
+             WHERE d.SessionID = '' AND d.EmpRowID = e.EmpRowID AND l.Date2 >= Date1 AND l.Date1 <= Date2) AS BankFee
+      FROM HR_tblEmpQuit q
+      JOIN HR_tmpEmp e ON e.EmpRowID = q.EmpRowID
+     WHERE q.iPause = 0 AND q.Date1 BETWEEN Date1 AND Date2
+       AND e.DepartID3 LIKE HR_fnLike(DepartID) AND e.EmpID LIKE HR_fnLike(EmpID)
+     ORDER BY e.DepartID3, e.EmpID;
+    DROP TEMPORARY TABLE IF EXISTS HR_tmpEmp;
+    CALL HR_spOutput(OutputName, 'HA_rptPaymentD', IsReturn);
+END //
+
+-- HA76: each employee's pay in the period against the period before it (the latest one ending before it starts).
+CREATE PROCEDURE HA_rptSalaryDiff(IN SessionID VARCHAR(20), IN PeriodID VARCHAR(10), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(50),
+    IN EmpID VARCHAR(20), IN iReport TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN UserID VARCHAR(20), IN OutputName VARCHAR(100))
+BEGIN
+    DECLARE vPrev VARCHAR(10) DEFAULT '';
+    SELECT l.PeriodID INTO vPrev FROM AD_tblPeriodList l
+     WHERE l.Date2 < (SELECT c.Date1 FROM AD_tblPeriodList c WHERE c.PeriodID = PeriodID) ORDER BY l.Date2 DESC LIMIT 1;
+    CALL HR_spEmpList_OnDate(Date2);
+    DROP TEMPORARY TABLE IF EXISTS HR_tmpOut;
+    CREATE TEMPORARY TABLE HR_tmpOut AS
+    SELECT e.BranchID3 AS BranchID, e.DepartID3 AS DepartID, e.DepartName, e.EmpID, e.EmpName, vPrev AS PeriodID1, PeriodID AS PeriodID2,
+           SUM(IF(p.PeriodID = vPrev, d.PayAmt, 0)) AS PayAmt1, SUM(IF(p.PeriodID = PeriodID, d.PayAmt, 0)) AS PayAmt2,
+           SUM(IF(p.PeriodID = PeriodID, d.PayAmt, -d.PayAmt)) AS DiffAmt
+      FROM HA_tblPaymentDetail d
+      JOIN HA_tblPayment p ON p.MRowID = d.MRowID
+      JOIN HR_tmpEmp e ON e.EmpRowID = d.EmpRowID
+     WHERE d.SessionID = '' AND p.PeriodID IN (vPrev, PeriodID)
+       AND e.DepartID3 LIKE HR_fnLike(DepartID) AND e.EmpID LIKE HR_fnLike(EmpID)
+     GROUP BY e.BranchID3, e.DepartID3, e.DepartName, e.EmpID, e.EmpName
+     ORDER BY e.DepartID3, e.EmpID;
+    DROP TEMPORARY TABLE IF EXISTS HR_tmpEmp;
+    CALL HR_spOutput(OutputName, 'HA_rptSalaryDiff', IsReturn);
+END //
+
+DELIMITER ;

@@ -1,0 +1,180 @@
+-- Payment (DP) and collection (DR) requests (CB_clsRequire, CB_frmRequire): header, lines, lines staged by a save under its SessionID.
+
+CREATE TABLE CB_tblRequire (
+    MRowID       VARCHAR(20)      NOT NULL PRIMARY KEY,
+    DocumentID   VARCHAR(50)      NOT NULL DEFAULT '',
+    DocumentDate DATE             NULL,
+    RequireDate  DATE             NULL,
+    Memo1        VARCHAR(250)     NOT NULL DEFAULT '',
+    Memo2        VARCHAR(250)     NOT NULL DEFAULT '',
+    ObjectID     VARCHAR(50)      NOT NULL DEFAULT '',
+    BranchID     VARCHAR(10)      NOT NULL DEFAULT '',
+    TransID      VARCHAR(10)      NOT NULL DEFAULT '',
+    OrglID       VARCHAR(10)      NOT NULL DEFAULT 'VND',
+    OrglRate     DECIMAL(18,4)    NOT NULL DEFAULT 1,
+    PRTypeID     VARCHAR(50)      NOT NULL DEFAULT '',
+    ProjID       VARCHAR(50)      NOT NULL DEFAULT '',
+    Payer        VARCHAR(250)     NOT NULL DEFAULT '',
+    OrglAmt      DECIMAL(18,4)    NOT NULL DEFAULT 0,
+    BaseAmt      DECIMAL(18,4)    NOT NULL DEFAULT 0,
+    DocAttach    VARCHAR(250)     NOT NULL DEFAULT '',
+    BankRowID    VARCHAR(50)      NOT NULL DEFAULT '',
+    iApp         TINYINT UNSIGNED NOT NULL DEFAULT 3,
+    iClosed      TINYINT UNSIGNED NOT NULL DEFAULT 0,
+    CreatorID    VARCHAR(20)      NOT NULL DEFAULT '',
+    CreatedDate  DATETIME         NOT NULL DEFAULT CURRENT_TIMESTAMP,
+    KEY (DocumentID)
+);
+
+CREATE TABLE CB_tblRequireDetail (
+    RowID     VARCHAR(20)   NOT NULL,
+    MRowID    VARCHAR(20)   NOT NULL DEFAULT '',
+    SessionID VARCHAR(20)   NOT NULL DEFAULT '',
+    AccountID VARCHAR(50)   NOT NULL DEFAULT '',
+    DebtObjID VARCHAR(50)   NOT NULL DEFAULT '',
+    DebtID    VARCHAR(50)   NOT NULL DEFAULT '',
+    OrglID    VARCHAR(10)   NOT NULL DEFAULT 'VND',
+    OrglRate  DECIMAL(18,4) NOT NULL DEFAULT 1,
+    OrglAmt1  DECIMAL(18,4) NOT NULL DEFAULT 0,
+    BaseAmt1  DECIMAL(18,4) NOT NULL DEFAULT 0,
+    VatID     VARCHAR(20)   NOT NULL DEFAULT '',
+    OrglAmt2  DECIMAL(18,4) NOT NULL DEFAULT 0,
+    BaseAmt2  DECIMAL(18,4) NOT NULL DEFAULT 0,
+    OrglAmt   DECIMAL(18,4) NOT NULL DEFAULT 0,
+    BaseAmt   DECIMAL(18,4) NOT NULL DEFAULT 0,
+    ProjID    VARCHAR(50)   NOT NULL DEFAULT '',
+    JobID     VARCHAR(50)   NOT NULL DEFAULT '',
+    CostID    VARCHAR(50)   NOT NULL DEFAULT '',
+    InvName   VARCHAR(250)  NOT NULL DEFAULT '',
+    InvAddr   VARCHAR(250)  NOT NULL DEFAULT '',
+    InvCode   VARCHAR(50)   NOT NULL DEFAULT '',
+    InvSeri   VARCHAR(50)   NOT NULL DEFAULT '',
+    InvNo     VARCHAR(50)   NOT NULL DEFAULT '',
+    InvDate   DATE          NULL,
+    InvRemark VARCHAR(250)  NOT NULL DEFAULT '',
+    InvMode   VARCHAR(50)   NOT NULL DEFAULT '',
+    IsImpInv  BOOLEAN       NOT NULL DEFAULT 0,
+    Remark1   VARCHAR(250)  NOT NULL DEFAULT '',
+    Remark2   VARCHAR(250)  NOT NULL DEFAULT '',
+    iRow      INT           NOT NULL DEFAULT 0,
+    PRIMARY KEY (RowID, SessionID),
+    KEY (MRowID)
+);
+
+DELIMITER //
+
+-- The list of one menu (DP or DR); the find bar's Where uses R (the request) and A (the creator's rights on the menu).
+CREATE PROCEDURE CB_spRequire_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
+BEGIN
+    SET @CB_sql = CONCAT('SELECT R.* FROM (SELECT q.MRowID, q.DocumentID, q.DocumentDate, q.RequireDate, ',
+        'DATE_FORMAT(q.DocumentDate, ''%Y/%m'') AS PeriodID, q.Memo1, q.Memo2, q.ObjectID, IFNULL(o.ObjectName1, '''') AS ObjectName1, ',
+        'q.BranchID, q.TransID, q.OrglID, q.OrglRate, q.PRTypeID, IFNULL(t.PRTypeName1, '''') AS PRTypeName1, q.ProjID, q.Payer, ',
+        'q.OrglAmt, q.BaseAmt, q.DocAttach, q.BankRowID, IFNULL(b.BankNo, '''') AS BankNo, IFNULL(b.BankName, '''') AS BankName, ',
+        'q.iApp, q.iClosed, 0 AS iColor, 0 AS Inherited, 0 AS ProcPer, q.CreatorID, q.CreatedDate ',
+        'FROM CB_tblRequire q LEFT JOIN CL_tblObjectList o ON o.ObjectID = q.ObjectID ',
+        'LEFT JOIN CL_tblPRTypeList t ON t.PRTypeID = q.PRTypeID LEFT JOIN CL_tblObjectBank b ON b.MRowID = q.BankRowID) R ',
+        'JOIN (SELECT x.MRowID, IFNULL(m.iSPC, 0) AS iSPC FROM CB_tblRequire x LEFT JOIN AD_tblMenuAllow m ',
+        'ON m.UserID = x.CreatorID AND m.BranchID = x.BranchID AND m.MenuID = x.TransID) A ON A.MRowID = R.MRowID ',
+        IFNULL(`Where`, ''), ' ORDER BY R.DocumentDate, R.DocumentID');
+    PREPARE CB_stmt FROM @CB_sql;
+    EXECUTE CB_stmt;
+    DEALLOCATE PREPARE CB_stmt;
+END //
+
+-- One request by its number (or key), for a voucher that takes it over (CB_clsVoucher.InfoPR_Get).
+CREATE PROCEDURE CB_spRequire_Get(IN PRID VARCHAR(50))
+BEGIN
+    SELECT q.MRowID, q.DocumentID, q.DocumentDate, q.RequireDate, q.Memo1, q.Memo2, q.ObjectID, IFNULL(o.ObjectName1, '') AS ObjectName1,
+           q.BranchID, q.TransID, q.OrglID, q.OrglRate, q.PRTypeID, q.ProjID, q.Payer, q.OrglAmt, q.BaseAmt, q.DocAttach, q.BankRowID
+      FROM CB_tblRequire q LEFT JOIN CL_tblObjectList o ON o.ObjectID = q.ObjectID
+     WHERE q.DocumentID = PRID OR q.MRowID = PRID
+     ORDER BY (q.DocumentID = PRID) DESC
+     LIMIT 1;
+END //
+
+-- Saves the header (a new one gets its key here) and puts the lines staged under SessionID in place of its old ones.
+CREATE PROCEDURE CB_spRequire_Save(IN MRowID VARCHAR(20), IN DocumentID VARCHAR(50), IN DocumentDate DATE, IN RequireDate DATE,
+    IN Memo1 VARCHAR(250), IN Memo2 VARCHAR(250), IN ObjectID VARCHAR(50), IN BranchID VARCHAR(10), IN TransID VARCHAR(10),
+    IN OrglID VARCHAR(10), IN OrglRate DECIMAL(18,4), IN PRTypeID VARCHAR(50), IN ProjID VARCHAR(50), IN Payer VARCHAR(250),
+    IN OrglAmt DECIMAL(18,4), IN BaseAmt DECIMAL(18,4), IN DocAttach VARCHAR(250), IN iApp TINYINT, IN CreatorID VARCHAR(20),
+    IN iSave TINYINT, IN SessionID VARCHAR(20))
+BEGIN
+    DECLARE vID VARCHAR(20) DEFAULT IFNULL(MRowID, '');
+    IF vID = '' OR NOT EXISTS (SELECT 1 FROM CB_tblRequire q WHERE q.MRowID = vID) THEN
+        IF vID = '' THEN SET vID = LEFT(REPLACE(UUID(), '-', ''), 20); END IF;
+        INSERT INTO CB_tblRequire (MRowID, CreatorID) VALUES (vID, IFNULL(CreatorID, ''));
+    END IF;
+    UPDATE CB_tblRequire q
+       SET q.DocumentID = IFNULL(DocumentID, ''), q.DocumentDate = DocumentDate, q.RequireDate = RequireDate,
+           q.Memo1 = IFNULL(Memo1, ''), q.Memo2 = IFNULL(Memo2, ''), q.ObjectID = IFNULL(ObjectID, ''), q.BranchID = IFNULL(BranchID, ''),
+           q.TransID = IFNULL(TransID, ''), q.OrglID = IFNULL(OrglID, 'VND'), q.OrglRate = IFNULL(OrglRate, 1),
+           q.PRTypeID = IFNULL(PRTypeID, ''), q.ProjID = IFNULL(ProjID, ''), q.Payer = IFNULL(Payer, ''),
+           q.OrglAmt = IFNULL(OrglAmt, 0), q.BaseAmt = IFNULL(BaseAmt, 0), q.DocAttach = IFNULL(DocAttach, ''), q.iApp = IFNULL(iApp, 3)
+     WHERE q.MRowID = vID;
+    IF EXISTS (SELECT 1 FROM CB_tblRequireDetail d WHERE d.SessionID = SessionID AND d.MRowID = '') THEN
+        DELETE d FROM CB_tblRequireDetail d WHERE d.MRowID = vID AND d.SessionID = '';
+        UPDATE CB_tblRequireDetail d SET d.MRowID = vID, d.SessionID = '' WHERE d.SessionID = SessionID AND d.MRowID = '';
+    END IF;
+    SELECT vID AS MRowID, TRUE AS IsReturn;
+END //
+
+CREATE PROCEDURE CB_spRequire_Del(IN MRowID VARCHAR(20))
+BEGIN
+    DELETE d FROM CB_tblRequireDetail d WHERE d.MRowID = MRowID;
+    DELETE q FROM CB_tblRequire q WHERE q.MRowID = MRowID;
+END //
+
+-- The object's bank account (CL_tblObjectBank) that the request pays into.
+CREATE PROCEDURE CB_spRequire_Bank(IN MRowID VARCHAR(20), IN BankRowID VARCHAR(50))
+BEGIN
+    UPDATE CB_tblRequire q SET q.BankRowID = IFNULL(BankRowID, '') WHERE q.MRowID = MRowID;
+END //
+
+-- The lines of a request, or (IsTemp) the lines staged under the session given as MRowID.
+CREATE PROCEDURE CB_spRequireDetail_Load(IN MRowID VARCHAR(20), IN IsTemp BOOLEAN)
+BEGIN
+    SELECT d.RowID, d.AccountID, d.DebtObjID, IFNULL(o.ObjectName1, '') AS DebtObjName, IFNULL(o.Address1, '') AS Address1,
+           IFNULL(o.TaxCode, '') AS TaxCode, d.DebtID, '' AS RefID, d.OrglID, d.OrglRate, d.OrglAmt1, d.BaseAmt1, d.VatID,
+           d.OrglAmt2, d.BaseAmt2, d.OrglAmt, d.BaseAmt, d.ProjID, d.JobID, d.CostID, d.InvName, d.InvAddr, d.InvCode, d.InvSeri,
+           d.InvNo, d.InvDate, d.InvRemark, d.InvMode, d.IsImpInv, d.Remark1, d.Remark2, d.iRow, 0 AS iLocked
+      FROM CB_tblRequireDetail d LEFT JOIN CL_tblObjectList o ON o.ObjectID = d.DebtObjID
+     WHERE (IsTemp AND d.SessionID = MRowID AND d.MRowID = '') OR (NOT IsTemp AND d.MRowID = MRowID AND d.SessionID = '')
+     ORDER BY d.iRow;
+END //
+
+-- Stages one line of a save under SessionID; a new line gets its key here.
+CREATE PROCEDURE CB_spRequireDetail_Save1(IN SessionID VARCHAR(20), IN RowID VARCHAR(20), IN AccountID VARCHAR(50), IN DebtObjID VARCHAR(50),
+    IN DebtID VARCHAR(50), IN OrglID VARCHAR(10), IN OrglRate DECIMAL(18,4), IN OrglAmt1 DECIMAL(18,4), IN BaseAmt1 DECIMAL(18,4),
+    IN VatID VARCHAR(20), IN OrglAmt2 DECIMAL(18,4), IN BaseAmt2 DECIMAL(18,4), IN OrglAmt DECIMAL(18,4), IN BaseAmt DECIMAL(18,4),
+    IN ProjID VARCHAR(50), IN JobID VARCHAR(50), IN CostID VARCHAR(50), IN InvName VARCHAR(250), IN InvAddr VARCHAR(250),
+    IN InvCode VARCHAR(50), IN InvSeri VARCHAR(50), IN InvNo VARCHAR(50), IN InvDate DATE, IN InvRemark VARCHAR(250),
+    IN InvMode VARCHAR(50), IN IsImpInv BOOLEAN, IN Remark1 VARCHAR(250), IN Remark2 VARCHAR(250), IN iRow INT)
+BEGIN
+    DECLARE vID VARCHAR(20) DEFAULT IFNULL(RowID, '');
+    IF vID = '' THEN SET vID = LEFT(REPLACE(UUID(), '-', ''), 20); END IF;
+    REPLACE INTO CB_tblRequireDetail (RowID, MRowID, SessionID, AccountID, DebtObjID, DebtID, OrglID, OrglRate, OrglAmt1, BaseAmt1, VatID,
+        OrglAmt2, BaseAmt2, OrglAmt, BaseAmt, ProjID, JobID, CostID, InvName, InvAddr, InvCode, InvSeri, InvNo, InvDate, InvRemark,
+        InvMode, IsImpInv, Remark1, Remark2, iRow)
+    VALUES (vID, '', SessionID, IFNULL(AccountID, ''), IFNULL(DebtObjID, ''), IFNULL(DebtID, ''), IFNULL(OrglID, 'VND'), IFNULL(OrglRate, 1),
+        IFNULL(OrglAmt1, 0), IFNULL(BaseAmt1, 0), IFNULL(VatID, ''), IFNULL(OrglAmt2, 0), IFNULL(BaseAmt2, 0), IFNULL(OrglAmt, 0),
+        IFNULL(BaseAmt, 0), IFNULL(ProjID, ''), IFNULL(JobID, ''), IFNULL(CostID, ''), IFNULL(InvName, ''), IFNULL(InvAddr, ''),
+        IFNULL(InvCode, ''), IFNULL(InvSeri, ''), IFNULL(InvNo, ''), InvDate, IFNULL(InvRemark, ''), IFNULL(InvMode, ''),
+        IFNULL(IsImpInv, 0), IFNULL(Remark1, ''), IFNULL(Remark2, ''), IFNULL(iRow, 0));
+END //
+
+-- The print rows of the requests picked under SessionID (CZ_tblSelectedList, Func.ListPrt): z<OutputName>_CB_tmpRequire.
+CREATE PROCEDURE CB_prtRequire(IN SessionID VARCHAR(20), IN OutputName VARCHAR(100))
+BEGIN
+    SET @CB_tbl = CONCAT('`z', REPLACE(IFNULL(OutputName, ''), '`', '``'), '_CB_tmpRequire`');
+    SET @CB_sql = CONCAT('DROP TABLE IF EXISTS ', @CB_tbl);
+    PREPARE CB_stmt FROM @CB_sql; EXECUTE CB_stmt; DEALLOCATE PREPARE CB_stmt;
+    SET @CB_sql = CONCAT('CREATE TABLE ', @CB_tbl, ' AS SELECT q.MRowID, q.DocumentID, q.DocumentDate, q.RequireDate, q.TransID, q.BranchID, ',
+        'q.Memo1, q.Memo2, q.ObjectID, IFNULL(o.ObjectName1, '''') AS ObjectName1, IFNULL(o.Address1, '''') AS Address1, q.Payer, ',
+        'q.OrglID, q.OrglRate, d.AccountID, d.DebtObjID, d.Remark1, d.OrglAmt, d.BaseAmt, d.iRow, IFNULL(b.BankNo, '''') AS BankNo, ',
+        'IFNULL(b.BankName, '''') AS BankName FROM CB_tblRequire q JOIN CB_tblRequireDetail d ON d.MRowID = q.MRowID AND d.SessionID = '''' ',
+        'LEFT JOIN CL_tblObjectList o ON o.ObjectID = q.ObjectID LEFT JOIN CL_tblObjectBank b ON b.MRowID = q.BankRowID ',
+        'WHERE q.MRowID IN (SELECT s.MRowID FROM CZ_tblSelectedList s WHERE s.SessionID = ?)');
+    PREPARE CB_stmt FROM @CB_sql; EXECUTE CB_stmt USING SessionID; DEALLOCATE PREPARE CB_stmt;
+END //
+
+DELIMITER ;

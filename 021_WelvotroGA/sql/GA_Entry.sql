@@ -1,0 +1,350 @@
+-- General journal (GA_clsEntry, GA_clsEntryDev, GA_frmEntry, GA_frmClosing, GA_frmChecking): the entries every part saves into, their lines and delivery/invoice data.
+
+CREATE TABLE GA_tblEntry (
+    MRowID       VARCHAR(20)      NOT NULL PRIMARY KEY,
+    DocumentID   VARCHAR(50)      NOT NULL DEFAULT '',
+    DocumentDate DATE             NULL,
+    EntryTime    DATETIME         NOT NULL DEFAULT CURRENT_TIMESTAMP,
+    Memo1        VARCHAR(250)     NOT NULL DEFAULT '',
+    Memo2        VARCHAR(250)     NOT NULL DEFAULT '',
+    ObjectID     VARCHAR(50)      NOT NULL DEFAULT '',
+    BranchID     VARCHAR(10)      NOT NULL DEFAULT '',
+    TransID      VARCHAR(10)      NOT NULL DEFAULT '',
+    iData        TINYINT UNSIGNED NOT NULL DEFAULT 1,
+    OrglID       VARCHAR(10)      NOT NULL DEFAULT 'VND',
+    OrglRate     DECIMAL(18,4)    NOT NULL DEFAULT 1,
+    PRTypeID     VARCHAR(50)      NOT NULL DEFAULT '',
+    ProjID       VARCHAR(50)      NOT NULL DEFAULT '',
+    IsCleared    BOOLEAN          NOT NULL DEFAULT 0,
+    IsPosted     BOOLEAN          NOT NULL DEFAULT 0,
+    iApp         TINYINT UNSIGNED NOT NULL DEFAULT 3,
+    iClosed      TINYINT UNSIGNED NOT NULL DEFAULT 0,
+    SysID        VARCHAR(20)      NOT NULL DEFAULT '',
+    CreatorID    VARCHAR(20)      NOT NULL DEFAULT '',
+    CreatedDate  DATETIME         NOT NULL DEFAULT CURRENT_TIMESTAMP,
+    KEY (DocumentID),
+    KEY (DocumentDate)
+);
+
+-- A line is the voucher's (SessionID '') or staged by a save under its SessionID (MRowID '').
+CREATE TABLE GA_tblEntryDetail (
+    RowID         VARCHAR(20)   NOT NULL,
+    MRowID        VARCHAR(20)   NOT NULL DEFAULT '',
+    SessionID     VARCHAR(20)   NOT NULL DEFAULT '',
+    AccountID     VARCHAR(50)   NOT NULL DEFAULT '',
+    Debit         DECIMAL(18,4) NOT NULL DEFAULT 0,
+    Credit        DECIMAL(18,4) NOT NULL DEFAULT 0,
+    OrglAmt       DECIMAL(18,4) NOT NULL DEFAULT 0,
+    DebtObjID     VARCHAR(50)   NOT NULL DEFAULT '',
+    DebtID        VARCHAR(50)   NOT NULL DEFAULT '',
+    OrglID        VARCHAR(10)   NOT NULL DEFAULT 'VND',
+    OrglRate      DECIMAL(18,4) NOT NULL DEFAULT 1,
+    ProjID        VARCHAR(50)   NOT NULL DEFAULT '',
+    JobID         VARCHAR(50)   NOT NULL DEFAULT '',
+    CostID        VARCHAR(50)   NOT NULL DEFAULT '',
+    Remark1       VARCHAR(250)  NOT NULL DEFAULT '',
+    Remark2       VARCHAR(250)  NOT NULL DEFAULT '',
+    OffsetID      VARCHAR(10)   NOT NULL DEFAULT '1',
+    VatID         VARCHAR(20)   NOT NULL DEFAULT '',
+    VatAcctID     VARCHAR(50)   NOT NULL DEFAULT '',
+    BaseAmtBefVat DECIMAL(18,4) NOT NULL DEFAULT 0,
+    BaseAmtVat    DECIMAL(18,4) NOT NULL DEFAULT 0,
+    InvName       VARCHAR(250)  NOT NULL DEFAULT '',
+    InvAddr       VARCHAR(250)  NOT NULL DEFAULT '',
+    InvForm       VARCHAR(20)   NOT NULL DEFAULT '',
+    InvSeri       VARCHAR(20)   NOT NULL DEFAULT '',
+    InvNo         VARCHAR(250)  NOT NULL DEFAULT '',
+    InvDate       DATE          NULL,
+    InvCode       VARCHAR(20)   NOT NULL DEFAULT '',
+    InvRemark     VARCHAR(250)  NOT NULL DEFAULT '',
+    InvMode       VARCHAR(50)   NOT NULL DEFAULT '',
+    InvRank       INT           NOT NULL DEFAULT 0,
+    IsImpInv      BOOLEAN       NOT NULL DEFAULT 0,
+    CFID          VARCHAR(5)    NOT NULL DEFAULT '',
+    BankRowID     VARCHAR(20)   NOT NULL DEFAULT '',
+    PRDRowID      VARCHAR(20)   NOT NULL DEFAULT '',
+    PRMRowID      VARCHAR(20)   NOT NULL DEFAULT '',
+    iRow          INT           NOT NULL DEFAULT 0,
+    PRIMARY KEY (RowID, SessionID),
+    KEY (MRowID),
+    KEY (AccountID)
+);
+
+-- Delivery, invoice and customs data of an entry (one row an MRowID; staged rows under SessionID while it is new).
+CREATE TABLE GA_tblEntryDev (
+    MRowID      VARCHAR(20)  NOT NULL,
+    SessionID   VARCHAR(20)  NOT NULL DEFAULT '',
+    IsCleared   BOOLEAN      NOT NULL DEFAULT 0,
+    DevTruckID  VARCHAR(50)  NOT NULL DEFAULT '',
+    DevAddrID   VARCHAR(50)  NOT NULL DEFAULT '',
+    DevShipper  VARCHAR(250) NOT NULL DEFAULT '',
+    DevReceiver VARCHAR(250) NOT NULL DEFAULT '',
+    DevDriver   VARCHAR(250) NOT NULL DEFAULT '',
+    DevTruck    VARCHAR(250) NOT NULL DEFAULT '',
+    DevAddr     VARCHAR(500) NOT NULL DEFAULT '',
+    DevTel      VARCHAR(100) NOT NULL DEFAULT '',
+    DevWeigh    VARCHAR(100) NOT NULL DEFAULT '',
+    DevRemark   VARCHAR(500) NOT NULL DEFAULT '',
+    BankRowID   VARCHAR(20)  NOT NULL DEFAULT '',
+    Invoice     VARCHAR(250) NOT NULL DEFAULT '',
+    InvForm     VARCHAR(50)  NOT NULL DEFAULT '',
+    InvSeri     VARCHAR(50)  NOT NULL DEFAULT '',
+    InvNo       VARCHAR(250) NOT NULL DEFAULT '',
+    InvDate     DATE         NULL,
+    InvName     VARCHAR(250) NOT NULL DEFAULT '',
+    InvAddr     VARCHAR(500) NOT NULL DEFAULT '',
+    InvCode     VARCHAR(50)  NOT NULL DEFAULT '',
+    InvIDNo     VARCHAR(50)  NOT NULL DEFAULT '',
+    InvBuyer    VARCHAR(250) NOT NULL DEFAULT '',
+    InvMode     VARCHAR(50)  NOT NULL DEFAULT '',
+    InvRemark   VARCHAR(500) NOT NULL DEFAULT '',
+    CusNo       VARCHAR(50)  NOT NULL DEFAULT '',
+    CusDate     DATE         NULL,
+    CusNationID VARCHAR(50)  NOT NULL DEFAULT '',
+    CusText     VARCHAR(500) NOT NULL DEFAULT '',
+    CusItem     VARCHAR(500) NOT NULL DEFAULT '',
+    CusTruck    VARCHAR(250) NOT NULL DEFAULT '',
+    LoginID     VARCHAR(20)  NOT NULL DEFAULT '',
+    PRIMARY KEY (MRowID, SessionID)
+);
+
+-- The vouchers that GA_frmChecking found, by the checking session.
+CREATE TABLE GA_tblChecking (
+    SessionID VARCHAR(20)  NOT NULL,
+    MRowID    VARCHAR(20)  NOT NULL,
+    ErrorText VARCHAR(250) NOT NULL DEFAULT '',
+    PRIMARY KEY (SessionID, MRowID)
+);
+
+DELIMITER //
+
+-- The vouchers of one menu; the find bar's Where uses G (the voucher with its object's name and period).
+CREATE PROCEDURE GA_spEntry_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
+BEGIN
+    SET @GA_sql = CONCAT('SELECT G.* FROM (SELECT e.MRowID, e.DocumentID, e.DocumentDate, DATE_FORMAT(e.DocumentDate, ''%Y/%m'') AS PeriodID, ',
+        'e.EntryTime, e.Memo1, e.Memo2, e.ObjectID, IFNULL(o.ObjectName1, '''') AS ObjectName1, e.BranchID, e.TransID, e.iData, e.OrglID, ',
+        'e.OrglRate, e.IsCleared, e.iApp, e.iClosed, e.SysID, 0 AS iColor, e.CreatorID, e.CreatedDate, ',
+        '(SELECT IFNULL(SUM(d.Debit), 0) FROM GA_tblEntryDetail d WHERE d.MRowID = e.MRowID AND d.SessionID = '''') AS BaseAmt ',
+        'FROM GA_tblEntry e LEFT JOIN CL_tblObjectList o ON o.ObjectID = e.ObjectID WHERE e.TransID = ?) G ',
+        IFNULL(`Where`, ''), ' ORDER BY G.DocumentDate, G.DocumentID');
+    PREPARE GA_stmt FROM @GA_sql;
+    EXECUTE GA_stmt USING TransID;
+    DEALLOCATE PREPARE GA_stmt;
+END //
+
+-- Saves the header (a new one gets its key, and an empty number the next one on FixedID) and puts the lines and
+-- delivery data staged under SessionID in place of the old ones.
+CREATE PROCEDURE GA_spEntry_Save(IN MRowID VARCHAR(20), IN DocumentID VARCHAR(50), IN DocumentDate DATE, IN Memo1 VARCHAR(250),
+    IN Memo2 VARCHAR(250), IN ObjectID VARCHAR(50), IN BranchID VARCHAR(10), IN TransID VARCHAR(10), IN iData TINYINT,
+    IN iApp TINYINT, IN SysID VARCHAR(20), IN CreatorID VARCHAR(20), IN iSave TINYINT, IN SessionID VARCHAR(20),
+    IN FixedID VARCHAR(50), IN LenNo TINYINT, IN IsFront BOOLEAN)
+BEGIN
+    DECLARE vID VARCHAR(20) DEFAULT IFNULL(MRowID, '');
+    DECLARE vDoc VARCHAR(50) DEFAULT IFNULL(DocumentID, '');
+    DECLARE vFix VARCHAR(50) DEFAULT IFNULL(FixedID, '');
+    DECLARE vLen TINYINT DEFAULT IF(IFNULL(LenNo, 0) = 0, 4, LenNo);
+    DECLARE vNo INT DEFAULT 0;
+    IF vDoc = '' THEN
+        SELECT IFNULL(MAX(CAST(IF(IsFront, LEFT(e.DocumentID, vLen), RIGHT(e.DocumentID, vLen)) AS UNSIGNED)), 0) + 1 INTO vNo
+          FROM GA_tblEntry e
+         WHERE CHAR_LENGTH(e.DocumentID) = CHAR_LENGTH(vFix) + vLen
+           AND IF(IsFront, RIGHT(e.DocumentID, CHAR_LENGTH(vFix)), LEFT(e.DocumentID, CHAR_LENGTH(vFix))) = vFix;
+        SET vDoc = IF(IsFront, CONCAT(LPAD(vNo, vLen, '0'), vFix), CONCAT(vFix, LPAD(vNo, vLen, '0')));
+    END IF;
+    IF vID = '' OR NOT EXISTS (SELECT 1 FROM GA_tblEntry e WHERE e.MRowID = vID) THEN
+        IF vID = '' THEN SET vID = LEFT(REPLACE(UUID(), '-', ''), 20); END IF;
+        INSERT INTO GA_tblEntry (MRowID, CreatorID) VALUES (vID, IFNULL(CreatorID, ''));
+    END IF;
+    UPDATE GA_tblEntry e
+       SET e.DocumentID = vDoc, e.DocumentDate = DocumentDate, e.Memo1 = IFNULL(Memo1, ''), e.Memo2 = IFNULL(Memo2, ''),
+           e.ObjectID = IFNULL(ObjectID, ''), e.BranchID = IFNULL(BranchID, ''), e.TransID = IFNULL(TransID, ''),
+           e.iData = IFNULL(iData, 1), e.iApp = IFNULL(iApp, 3), e.SysID = IFNULL(SysID, ''), e.IsPosted = 0
+     WHERE e.MRowID = vID;
+    IF EXISTS (SELECT 1 FROM GA_tblEntryDetail d WHERE d.SessionID = SessionID AND d.MRowID = '') THEN
+        DELETE d FROM GA_tblEntryDetail d WHERE d.MRowID = vID AND d.SessionID = '';
+        UPDATE GA_tblEntryDetail d SET d.MRowID = vID, d.SessionID = '' WHERE d.SessionID = SessionID AND d.MRowID = '';
+    END IF;
+    IF EXISTS (SELECT 1 FROM GA_tblEntryDev v WHERE v.SessionID = SessionID) THEN
+        DELETE v FROM GA_tblEntryDev v WHERE v.MRowID = vID AND v.SessionID = '';
+        UPDATE GA_tblEntryDev v SET v.MRowID = vID, v.SessionID = '' WHERE v.SessionID = SessionID;
+        UPDATE GA_tblEntry e JOIN GA_tblEntryDev v ON v.MRowID = e.MRowID AND v.SessionID = '' SET e.IsCleared = v.IsCleared WHERE e.MRowID = vID;
+    END IF;
+    SELECT vID AS MRowID, vDoc AS DocumentID, TRUE AS IsReturn;
+END //
+
+CREATE PROCEDURE GA_spEntry_Del(IN MRowID VARCHAR(20))
+BEGIN
+    DELETE d FROM GA_tblEntryDetail d WHERE d.MRowID = MRowID;
+    DELETE v FROM GA_tblEntryDev v WHERE v.MRowID = MRowID;
+    DELETE e FROM GA_tblEntry e WHERE e.MRowID = MRowID;
+END //
+
+-- Marks the entries posted to the ledger: one voucher (MRowID), or all of TransID/BranchID ('' or '%' all) between Date1 and Date2;
+-- a voucher whose debits and credits differ stays unposted.
+CREATE PROCEDURE GA_spEntry_Post(IN SessionID VARCHAR(20), IN TransID VARCHAR(10), IN BranchID VARCHAR(10), IN MRowID VARCHAR(20),
+    IN Date1 DATE, IN Date2 DATE)
+BEGIN
+    UPDATE GA_tblEntry e
+       SET e.IsPosted = ((SELECT IFNULL(SUM(d.Debit - d.Credit), 0) FROM GA_tblEntryDetail d WHERE d.MRowID = e.MRowID AND d.SessionID = '') = 0)
+     WHERE (IFNULL(MRowID, '') <> '' AND e.MRowID = MRowID)
+        OR (IFNULL(MRowID, '') = '' AND e.DocumentDate BETWEEN Date1 AND Date2
+            AND (IFNULL(TransID, '') IN ('', '%') OR e.TransID = TransID) AND (IFNULL(BranchID, '') IN ('', '%') OR e.BranchID = BranchID));
+END //
+
+-- The lines of a voucher, or (IsTemp) the lines staged under the session given as MRowID.
+CREATE PROCEDURE GA_spEntryDetail_Load(IN MRowID VARCHAR(20), IN IsTemp BOOLEAN)
+BEGIN
+    SELECT d.RowID, d.MRowID, d.AccountID, IFNULL(a.AccountName1, '') AS AccountName1, IFNULL(a.iAccount, 9) AS iAccount, d.Debit, d.Credit,
+           d.OrglAmt, d.DebtObjID, IFNULL(o.ObjectName1, '') AS DebtObjName, IFNULL(o.Address1, '') AS Address1, IFNULL(o.TaxCode, '') AS TaxCode,
+           d.DebtID, '' AS RefID, d.OrglID, d.OrglRate, d.ProjID, d.JobID, IFNULL(j.JobName1, '') AS JobName1, d.CostID,
+           IFNULL(c.CostName1, '') AS CostName1, d.Remark1, d.Remark2, d.OffsetID, d.VatID, d.VatAcctID, d.BaseAmtBefVat, d.BaseAmtVat,
+           d.BaseAmtBefVat + d.BaseAmtVat AS BaseAmtAftVat, d.InvName, d.InvAddr, d.InvForm, d.InvSeri, d.InvNo, d.InvDate, d.InvCode,
+           d.InvRemark, d.InvMode, d.InvRank, d.IsImpInv, d.CFID, d.BankRowID, d.PRDRowID, d.PRMRowID, d.iRow, 0 AS iLocked
+      FROM GA_tblEntryDetail d
+      LEFT JOIN CL_tblAccountList a ON a.AccountID = d.AccountID
+      LEFT JOIN CL_tblObjectList o ON o.ObjectID = d.DebtObjID
+      LEFT JOIN CL_tblJobList j ON j.JobID = d.JobID
+      LEFT JOIN CL_tblCostList c ON c.CostID = d.CostID
+     WHERE (IsTemp AND d.SessionID = MRowID AND d.MRowID = '') OR (NOT IsTemp AND d.MRowID = MRowID AND d.SessionID = '')
+     ORDER BY d.iRow;
+END //
+
+-- Stages one line of a save under SessionID; a new line gets its key here.
+CREATE PROCEDURE GA_spEntryDetail_Save(IN SessionID VARCHAR(20), IN RowID VARCHAR(20), IN MRowID VARCHAR(20), IN AccountID VARCHAR(50),
+    IN Debit DECIMAL(18,4), IN Credit DECIMAL(18,4), IN OrglAmt DECIMAL(18,4), IN DebtObjID VARCHAR(50), IN DebtID VARCHAR(50),
+    IN OrglID VARCHAR(10), IN OrglRate DECIMAL(18,4), IN ProjID VARCHAR(50), IN JobID VARCHAR(50), IN CostID VARCHAR(50),
+    IN Remark1 VARCHAR(250), IN Remark2 VARCHAR(250), IN OffsetID VARCHAR(10), IN VatID VARCHAR(20), IN VatAcctID VARCHAR(50),
+    IN BaseAmtBefVat DECIMAL(18,4), IN BaseAmtVat DECIMAL(18,4), IN InvName VARCHAR(250), IN InvAddr VARCHAR(250),
+    IN InvForm VARCHAR(20), IN InvSeri VARCHAR(20), IN InvNo VARCHAR(250), IN InvDate DATE, IN InvCode VARCHAR(20),
+    IN InvRemark VARCHAR(250), IN InvMode VARCHAR(50), IN InvRank INT, IN IsImpInv BOOLEAN, IN CFID VARCHAR(5),
+    IN BankRowID VARCHAR(20), IN PRDRowID VARCHAR(20), IN PRMRowID VARCHAR(20), IN iRow INT)
+BEGIN
+    DECLARE vID VARCHAR(20) DEFAULT IFNULL(RowID, '');
+    IF vID = '' THEN SET vID = LEFT(REPLACE(UUID(), '-', ''), 20); END IF;
+    REPLACE INTO GA_tblEntryDetail (RowID, MRowID, SessionID, AccountID, Debit, Credit, OrglAmt, DebtObjID, DebtID, OrglID, OrglRate,
+        ProjID, JobID, CostID, Remark1, Remark2, OffsetID, VatID, VatAcctID, BaseAmtBefVat, BaseAmtVat, InvName, InvAddr, InvForm,
+        InvSeri, InvNo, InvDate, InvCode, InvRemark, InvMode, InvRank, IsImpInv, CFID, BankRowID, PRDRowID, PRMRowID, iRow)
+    VALUES (vID, '', SessionID, IFNULL(AccountID, ''), IFNULL(Debit, 0), IFNULL(Credit, 0), IFNULL(OrglAmt, 0), IFNULL(DebtObjID, ''),
+        IFNULL(DebtID, ''), IFNULL(OrglID, 'VND'), IFNULL(OrglRate, 1), IFNULL(ProjID, ''), IFNULL(JobID, ''), IFNULL(CostID, ''),
+        IFNULL(Remark1, ''), IFNULL(Remark2, ''), IFNULL(OffsetID, '1'), IFNULL(VatID, ''), IFNULL(VatAcctID, ''),
+        IFNULL(BaseAmtBefVat, 0), IFNULL(BaseAmtVat, 0), IFNULL(InvName, ''), IFNULL(InvAddr, ''), IFNULL(InvForm, ''),
+        IFNULL(InvSeri, ''), IFNULL(InvNo, ''), InvDate, IFNULL(InvCode, ''), IFNULL(InvRemark, ''), IFNULL(InvMode, ''),
+        IFNULL(InvRank, 0), IFNULL(IsImpInv, 0), IFNULL(CFID, ''), IFNULL(BankRowID, ''), IFNULL(PRDRowID, ''), IFNULL(PRMRowID, ''),
+        IFNULL(iRow, 0));
+END //
+
+-- Stages the delivery, invoice and customs data of a save under SessionID (GA_clsEntryDev.DevSave).
+CREATE PROCEDURE GA_spEntryDev_Save1(IN SessionID VARCHAR(20), IN MRowID VARCHAR(20), IN IsCleared BOOLEAN, IN DevTruckID VARCHAR(50),
+    IN DevAddrID VARCHAR(50), IN DevShipper VARCHAR(250), IN DevReceiver VARCHAR(250), IN DevDriver VARCHAR(250), IN DevTruck VARCHAR(250),
+    IN DevAddr VARCHAR(500), IN DevTel VARCHAR(100), IN DevRemark VARCHAR(500), IN Invoice VARCHAR(250), IN InvForm VARCHAR(50),
+    IN InvSeri VARCHAR(50), IN InvNo VARCHAR(250), IN InvDate DATE, IN InvName VARCHAR(250), IN InvAddr VARCHAR(500),
+    IN InvCode VARCHAR(50), IN InvIDNo VARCHAR(50), IN InvBuyer VARCHAR(250), IN InvMode VARCHAR(50), IN InvRemark VARCHAR(500),
+    IN CusNo VARCHAR(50), IN CusDate DATE, IN CusNationID VARCHAR(50), IN CusText VARCHAR(500), IN CusItem VARCHAR(500),
+    IN CusTruck VARCHAR(250), IN iSave TINYINT)
+BEGIN
+    DECLARE vWeigh VARCHAR(100) DEFAULT IFNULL((SELECT v.DevWeigh FROM GA_tblEntryDev v WHERE v.MRowID = MRowID AND v.SessionID = '' LIMIT 1), '');
+    DELETE v FROM GA_tblEntryDev v WHERE v.SessionID = SessionID;
+    INSERT INTO GA_tblEntryDev (MRowID, SessionID, IsCleared, DevTruckID, DevAddrID, DevShipper, DevReceiver, DevDriver, DevTruck, DevAddr,
+        DevTel, DevWeigh, DevRemark, Invoice, InvForm, InvSeri, InvNo, InvDate, InvName, InvAddr, InvCode, InvIDNo, InvBuyer, InvMode,
+        InvRemark, CusNo, CusDate, CusNationID, CusText, CusItem, CusTruck)
+    VALUES (IFNULL(MRowID, ''), SessionID, IFNULL(IsCleared, 0), IFNULL(DevTruckID, ''), IFNULL(DevAddrID, ''), IFNULL(DevShipper, ''),
+        IFNULL(DevReceiver, ''), IFNULL(DevDriver, ''), IFNULL(DevTruck, ''), IFNULL(DevAddr, ''), IFNULL(DevTel, ''), vWeigh,
+        IFNULL(DevRemark, ''), IFNULL(Invoice, ''), IFNULL(InvForm, ''), IFNULL(InvSeri, ''), IFNULL(InvNo, ''), InvDate,
+        IFNULL(InvName, ''), IFNULL(InvAddr, ''), IFNULL(InvCode, ''), IFNULL(InvIDNo, ''), IFNULL(InvBuyer, ''), IFNULL(InvMode, ''),
+        IFNULL(InvRemark, ''), IFNULL(CusNo, ''), CusDate, IFNULL(CusNationID, ''), IFNULL(CusText, ''), IFNULL(CusItem, ''),
+        IFNULL(CusTruck, ''));
+END //
+
+-- Links the delivery address, weight and bank row to a saved entry.
+CREATE PROCEDURE GA_spEntryDev_Set(IN TransID VARCHAR(10), IN MRowID VARCHAR(20), IN DevAddrID VARCHAR(50), IN DevWeigh VARCHAR(100),
+    IN BankRowID VARCHAR(20), IN LoginID VARCHAR(20))
+BEGIN
+    INSERT IGNORE INTO GA_tblEntryDev (MRowID, SessionID) VALUES (MRowID, '');
+    UPDATE GA_tblEntryDev v
+       SET v.DevAddrID = IFNULL(DevAddrID, ''), v.DevWeigh = IFNULL(DevWeigh, ''), v.BankRowID = IFNULL(BankRowID, ''), v.LoginID = IFNULL(LoginID, '')
+     WHERE v.MRowID = MRowID AND v.SessionID = '';
+END //
+
+-- The closing lines of a period (GA_clsEntry.Closing): each revenue/expense account (5*-8*) of the branch (IsBranch: all branches)
+-- is closed into the result account 911, and 911's balance into the profit account 421, one offset group a pair.
+CREATE PROCEDURE GA_spClosing_Calc(IN PeriodID VARCHAR(10), IN BranchID VARCHAR(10), IN iData TINYINT, IN `911` VARCHAR(50),
+    IN `421` VARCHAR(50), IN IsBranch BOOLEAN)
+BEGIN
+    DECLARE vD1 DATE; DECLARE vD2 DATE; DECLARE vNet DECIMAL(18,4);
+    SELECT p.Date1, p.Date2 INTO vD1, vD2 FROM AD_tblPeriodList p WHERE p.PeriodID = PeriodID;
+    DROP TEMPORARY TABLE IF EXISTS GA_tmpClosing;
+    CREATE TEMPORARY TABLE GA_tmpClosing AS
+    SELECT d.AccountID, SUM(d.Debit - d.Credit) AS Bal
+      FROM GA_tblEntry e JOIN GA_tblEntryDetail d ON d.MRowID = e.MRowID AND d.SessionID = ''
+     WHERE e.DocumentDate BETWEEN vD1 AND vD2 AND (IsBranch OR e.BranchID = BranchID) AND (IFNULL(iData, 0) = 0 OR e.iData = iData)
+       AND LEFT(d.AccountID, 1) IN ('5', '6', '7', '8') AND d.AccountID NOT LIKE CONCAT(`911`, '%')
+     GROUP BY d.AccountID
+    HAVING SUM(d.Debit - d.Credit) <> 0;
+    SELECT IFNULL(SUM(t.Bal), 0) INTO vNet FROM GA_tmpClosing t;
+    SELECT '' AS RowID, '' AS MRowID, x.AccountID, IFNULL(a.AccountName1, '') AS AccountName1, IFNULL(a.iAccount, 9) AS iAccount,
+           x.Debit, x.Credit, x.Debit + x.Credit AS OrglAmt, '' AS DebtObjID, '' AS DebtObjName, '' AS DebtID, '' AS RefID, 'VND' AS OrglID,
+           1 AS OrglRate, '' AS ProjID, '' AS JobID, '' AS JobName1, '' AS CostID, '' AS CostName1, x.Remark1, x.Remark2, x.OffsetID,
+           '' AS VatID, '' AS VatAcctID, 0 AS BaseAmtBefVat, 0 AS BaseAmtVat, 0 AS BaseAmtAftVat, '' AS InvName, '' AS InvAddr, '' AS InvForm,
+           '' AS InvSeri, '' AS InvNo, NULL AS InvDate, '' AS InvCode, '' AS InvRemark, '' AS InvMode, 0 AS InvRank, 0 AS IsImpInv,
+           '' AS CFID, '' AS BankRowID, '' AS PRDRowID, '' AS PRMRowID, x.iRow, 0 AS iLocked
+      FROM (SELECT t.AccountID, IF(t.Bal < 0, -t.Bal, 0) AS Debit, IF(t.Bal > 0, t.Bal, 0) AS Credit,
+                   CONCAT('Kết chuyển ', t.AccountID, ' sang ', `911`) AS Remark1, CONCAT('Closing ', t.AccountID) AS Remark2,
+                   CAST(ROW_NUMBER() OVER (ORDER BY t.AccountID) AS CHAR) AS OffsetID, ROW_NUMBER() OVER (ORDER BY t.AccountID) * 2 - 1 AS iRow
+              FROM GA_tmpClosing t
+            UNION ALL
+            SELECT `911`, IF(t.Bal > 0, t.Bal, 0), IF(t.Bal < 0, -t.Bal, 0), CONCAT('Kết chuyển ', t.AccountID, ' sang ', `911`),
+                   CONCAT('Closing ', t.AccountID), CAST(ROW_NUMBER() OVER (ORDER BY t.AccountID) AS CHAR), ROW_NUMBER() OVER (ORDER BY t.AccountID) * 2
+              FROM GA_tmpClosing t
+            UNION ALL
+            SELECT `911`, IF(vNet < 0, -vNet, 0), IF(vNet > 0, vNet, 0), CONCAT('Kết chuyển lãi lỗ sang ', `421`), 'Closing profit', 'KQ', 100000
+              FROM DUAL WHERE vNet <> 0
+            UNION ALL
+            SELECT `421`, IF(vNet > 0, vNet, 0), IF(vNet < 0, -vNet, 0), CONCAT('Kết chuyển lãi lỗ sang ', `421`), 'Closing profit', 'KQ', 100001
+              FROM DUAL WHERE vNet <> 0) x
+      LEFT JOIN CL_tblAccountList a ON a.AccountID = x.AccountID
+     ORDER BY x.iRow;
+    DROP TEMPORARY TABLE IF EXISTS GA_tmpClosing;
+END //
+
+-- Finds the vouchers between Date1 and Date2 with a fault of kind iOption (1 a line on a missing or parent account, 2 an offset
+-- group whose debits and credits differ, 3 no lines, 4 debits and credits that differ), after re-posting them when IsRePost.
+CREATE PROCEDURE GA_spChecking_Run(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN iOption TINYINT, IN IsRePost BOOLEAN,
+    IN UserID VARCHAR(20))
+BEGIN
+    IF IsRePost THEN CALL GA_spEntry_Post(SessionID, '', '', '', Date1, Date2); END IF;
+    DELETE c FROM GA_tblChecking c WHERE c.SessionID = SessionID;
+    INSERT INTO GA_tblChecking (SessionID, MRowID, ErrorText)
+    SELECT SessionID, e.MRowID,
+           CASE iOption WHEN 1 THEN 'Tài khoản không có hoặc là tài khoản tổng hợp' WHEN 2 THEN 'Không đối ứng'
+                        WHEN 3 THEN 'Không hạch toán' ELSE 'Nợ và Có không cân' END
+      FROM GA_tblEntry e
+     WHERE e.DocumentDate BETWEEN Date1 AND Date2
+       AND CASE iOption
+           WHEN 1 THEN EXISTS (SELECT 1 FROM GA_tblEntryDetail d LEFT JOIN CL_tblAccountList a ON a.AccountID = d.AccountID
+                                WHERE d.MRowID = e.MRowID AND d.SessionID = '' AND (a.AccountID IS NULL OR a.IsParent = 1))
+           WHEN 2 THEN EXISTS (SELECT 1 FROM GA_tblEntryDetail d WHERE d.MRowID = e.MRowID AND d.SessionID = ''
+                                GROUP BY d.OffsetID HAVING SUM(d.Debit) <> SUM(d.Credit))
+           WHEN 3 THEN NOT EXISTS (SELECT 1 FROM GA_tblEntryDetail d WHERE d.MRowID = e.MRowID AND d.SessionID = '')
+           ELSE (SELECT IFNULL(SUM(d.Debit - d.Credit), 0) FROM GA_tblEntryDetail d WHERE d.MRowID = e.MRowID AND d.SessionID = '') <> 0
+           END;
+    SELECT e.MRowID, e.TransID, e.DocumentID, e.DocumentDate, e.BranchID, e.Memo1, e.ObjectID, c.ErrorText,
+           (SELECT IFNULL(SUM(d.Debit), 0) FROM GA_tblEntryDetail d WHERE d.MRowID = e.MRowID AND d.SessionID = '') AS Debit,
+           (SELECT IFNULL(SUM(d.Credit), 0) FROM GA_tblEntryDetail d WHERE d.MRowID = e.MRowID AND d.SessionID = '') AS Credit
+      FROM GA_tblChecking c JOIN GA_tblEntry e ON e.MRowID = c.MRowID
+     WHERE c.SessionID = SessionID
+     ORDER BY e.TransID, e.DocumentDate, e.DocumentID;
+END //
+
+-- The lines of the vouchers the last GA_spChecking_Run of the session found.
+CREATE PROCEDURE GA_spChecking_Detail(IN SessionID VARCHAR(20), IN UserID VARCHAR(20))
+BEGIN
+    SELECT d.MRowID, d.RowID, d.AccountID, IFNULL(a.AccountName1, '') AS AccountName1, d.Debit, d.Credit, d.OffsetID, d.DebtObjID,
+           d.ProjID, d.JobID, d.CostID, d.Remark1, d.iRow
+      FROM GA_tblChecking c
+      JOIN GA_tblEntryDetail d ON d.MRowID = c.MRowID AND d.SessionID = ''
+      LEFT JOIN CL_tblAccountList a ON a.AccountID = d.AccountID
+     WHERE c.SessionID = SessionID
+     ORDER BY d.MRowID, d.iRow;
+END //
+
+DELIMITER ;

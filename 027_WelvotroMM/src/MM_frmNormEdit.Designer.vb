@@ -1,0 +1,173 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class MM_frmNormEdit
+    Inherits Welvotro.Libs.JS_Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(MM_frmNormEdit))
+        Me.DockManager1 = New DevExpress.XtraBars.Docking.DockManager(Me.components)
+        Me.grbList = New Welvotro.Libs.JS_GroupControl()
+        Me.JS_ActionBar1 = New Welvotro.Libs.JS_ActionBar()
+        Me.dgcList = New Welvotro.Libs.JS_GridControl()
+        Me.dgbList = New Welvotro.Libs.JS_GridBanded()
+        Me.JS_FindBar1 = New Welvotro.Libs.JS_FindBar()
+        CType(Me.DockManager1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.grbList, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.grbList.SuspendLayout()
+        CType(Me.dgcList, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.dgbList, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'DockManager1
+        '
+        Me.DockManager1.DockingOptions.ShowCloseButton = False
+        Me.DockManager1.DockingOptions.ShowMaximizeButton = False
+        Me.DockManager1.Form = Me
+        Me.DockManager1.TopZIndexControls.AddRange(New String() {"DevExpress.XtraBars.BarDockControl", "DevExpress.XtraBars.StandaloneBarDockControl", "System.Windows.Forms.StatusBar", "System.Windows.Forms.MenuStrip", "System.Windows.Forms.StatusStrip", "DevExpress.XtraBars.Ribbon.RibbonStatusBar", "DevExpress.XtraBars.Ribbon.RibbonControl", "DevExpress.XtraBars.Navigation.OfficeNavigationBar", "DevExpress.XtraBars.Navigation.TileNavPane", "DevExpress.XtraBars.TabFormControl"})
+        '
+        'grbList
+        '
+        Me.grbList.AppearanceCaption.Font = New System.Drawing.Font("Tahoma", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.grbList.AppearanceCaption.Options.UseFont = True
+        Me.grbList.CaptionImageOptions.Image = My.Resources.Resources.right_16x16
+        Me.grbList.Controls.Add(Me.dgcList)
+        Me.grbList.Controls.Add(Me.JS_ActionBar1)
+        Me.grbList.Controls.Add(Me.JS_FindBar1)
+        Me.grbList.CustomHeaderButtonsLocation = DevExpress.Utils.GroupElementLocation.AfterText
+        Me.grbList.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.grbList.IsCanEdit = False
+        Me.grbList.Location = New System.Drawing.Point(0, 0)
+        Me.grbList.Name = "grbList"
+        Me.grbList.Size = New System.Drawing.Size(1350, 729)
+        Me.grbList.TabIndex = 0
+        Me.grbList.Text = "ĐỊNH MỨC NGUYÊN LIỆU"
+        Me.grbList.Text1 = Nothing
+        Me.grbList.Text2 = Nothing
+        Me.grbList.Value = CType(0, Byte)
+        '
+        'JS_ActionBar1
+        '
+        Me.JS_ActionBar1.AddEnable = True
+        Me.JS_ActionBar1.AddImage = CType(resources.GetObject("JS_ActionBar1.AddImage"), System.Drawing.Image)
+        Me.JS_ActionBar1.AddText1 = "Đọc dữ liệu"
+        Me.JS_ActionBar1.AddText2 = "Add"
+        Me.JS_ActionBar1.AddVisible = True
+        Me.JS_ActionBar1.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.JS_ActionBar1.Appearance.Options.UseFont = True
+        Me.JS_ActionBar1.CloseEnable = True
+        Me.JS_ActionBar1.CloseImage = CType(resources.GetObject("JS_ActionBar1.CloseImage"), System.Drawing.Image)
+        Me.JS_ActionBar1.CloseText1 = "Đóng"
+        Me.JS_ActionBar1.CloseText2 = "Close"
+        Me.JS_ActionBar1.CloseVisible = True
+        Me.JS_ActionBar1.DelEnable = True
+        Me.JS_ActionBar1.DelImage = CType(resources.GetObject("JS_ActionBar1.DelImage"), System.Drawing.Image)
+        Me.JS_ActionBar1.DelText1 = "Xóa"
+        Me.JS_ActionBar1.DelText2 = "Del"
+        Me.JS_ActionBar1.DelVisible = False
+        Me.JS_ActionBar1.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.JS_ActionBar1.EditEnable = True
+        Me.JS_ActionBar1.EditImage = CType(resources.GetObject("JS_ActionBar1.EditImage"), System.Drawing.Image)
+        Me.JS_ActionBar1.EditText1 = "Sửa"
+        Me.JS_ActionBar1.EditText2 = "Edit"
+        Me.JS_ActionBar1.EditVisible = True
+        Me.JS_ActionBar1.IsAllow = False
+        Me.JS_ActionBar1.IsLockControl = True
+        Me.JS_ActionBar1.IsShowAlert = True
+        Me.JS_ActionBar1.Location = New System.Drawing.Point(2, 689)
+        Me.JS_ActionBar1.Name = "JS_ActionBar1"
+        Me.JS_ActionBar1.NaviEnable = True
+        Me.JS_ActionBar1.NaviVisible = True
+        Me.JS_ActionBar1.PrintEnable = True
+        Me.JS_ActionBar1.PrintImage = CType(resources.GetObject("JS_ActionBar1.PrintImage"), System.Drawing.Image)
+        Me.JS_ActionBar1.PrintText1 = "Xem/In"
+        Me.JS_ActionBar1.PrintText2 = "Print"
+        Me.JS_ActionBar1.PrintVisible = False
+        Me.JS_ActionBar1.SaveEnable = True
+        Me.JS_ActionBar1.SaveImage = CType(resources.GetObject("JS_ActionBar1.SaveImage"), System.Drawing.Image)
+        Me.JS_ActionBar1.SaveText1 = "Lưu"
+        Me.JS_ActionBar1.SaveText2 = "Save"
+        Me.JS_ActionBar1.SaveVisible = True
+        Me.JS_ActionBar1.Size = New System.Drawing.Size(1346, 38)
+        Me.JS_ActionBar1.TabIndex = 0
+        Me.JS_ActionBar1.UndoEnable = True
+        Me.JS_ActionBar1.UndoImage = CType(resources.GetObject("JS_ActionBar1.UndoImage"), System.Drawing.Image)
+        Me.JS_ActionBar1.UndoText1 = "Khôi phục"
+        Me.JS_ActionBar1.UndoText2 = "UnSave"
+        Me.JS_ActionBar1.UndoVisible = True
+        '
+        'dgcList
+        '
+        Me.dgcList.Location = New System.Drawing.Point(297, 106)
+        Me.dgcList.MainView = Me.dgbList
+        Me.dgcList.Name = "dgcList"
+        Me.dgcList.Size = New System.Drawing.Size(400, 200)
+        Me.dgcList.TabIndex = 1
+        Me.dgcList.ViewCollection.AddRange(New DevExpress.XtraGrid.Views.Base.BaseView() {Me.dgbList})
+        '
+        'dgbList
+        '
+        '
+        'JS_FindBar1
+        '
+        Me.JS_FindBar1.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.JS_FindBar1.Appearance.Options.UseFont = True
+        Me.JS_FindBar1.Dock = System.Windows.Forms.DockStyle.Right
+        Me.JS_FindBar1.Excel = ""
+        Me.JS_FindBar1.Except = ""
+        Me.JS_FindBar1.FindID = ""
+        Me.JS_FindBar1.IsCustomImp = False
+        Me.JS_FindBar1.IsLockNoneFind = False
+        Me.JS_FindBar1.Name = "JS_FindBar1"
+        Me.JS_FindBar1.SelectedVisible = False
+        Me.JS_FindBar1.Size = New System.Drawing.Size(265, 488)
+        Me.JS_FindBar1.TabIndex = 2
+        Me.JS_FindBar1.Where = Nothing
+        Me.dgbList.GridControl = Me.dgcList
+        Me.dgbList.Name = "dgvList"
+        '
+        'MM_frmNormEdit
+        '
+        Me.Appearance.Options.UseFont = True
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(7.0!, 14.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(1350, 729)
+        Me.Controls.Add(Me.grbList)
+        Me.Name = "MM_frmNormEdit"
+        Me.Padding = New System.Windows.Forms.Padding(0)
+        Me.Text = "Sửa định mức nguyên liệu"
+        CType(Me.DockManager1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.grbList, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.grbList.ResumeLayout(False)
+        CType(Me.dgcList, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.dgbList, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+
+    End Sub
+
+    Friend WithEvents DockManager1 As DevExpress.XtraBars.Docking.DockManager
+    Friend WithEvents grbList As Welvotro.Libs.JS_GroupControl
+    Friend WithEvents JS_ActionBar1 As Welvotro.Libs.JS_ActionBar
+    Friend WithEvents dgcList As Welvotro.Libs.JS_GridControl
+    Friend WithEvents dgbList As Welvotro.Libs.JS_GridBanded
+    Friend WithEvents JS_FindBar1 As Welvotro.Libs.JS_FindBar
+
+End Class

@@ -1,0 +1,39 @@
+Imports Welvotro.AD
+
+<Collection("Program")>
+Public Class StartTests
+
+    <Fact>
+    Public Sub LogIn_TakesTheSeededAdministratorAndRefusesAWrongOrEmptyPassword()
+        Assert.False(frmLogin.LogIn("ADMIN", "wrong"))
+        Assert.False(frmLogin.LogIn("ADMIN", ""))
+        Assert.True(frmLogin.LogIn("admin", "admin123"))
+        Assert.Equal("ADMIN", JS_LoginID)
+        Assert.True(JS_IsAdmin)
+        Assert.Equal("CN01", JS_BranchID)
+        Assert.Equal(JS_CurrentDate.ToString("yyyy/MM"), JS_PeriodID)
+    End Sub
+
+    <Fact>
+    Public Sub MenuRight_IsRefusedToAUserWithoutItAndGivenToTheAdministrator()
+        Session.UserAdd("TUSER1", "pass1", False)
+        Dim denied As New JS_MenuAllow With {.MenuID = "CLA", .UserID = "TUSER1", .BranchID = "CN01"}
+        denied.AllowGet()
+        Assert.False(denied.IsRun)
+        Dim allowed As New JS_MenuAllow With {.MenuID = "CLA", .UserID = "ADMIN", .BranchID = "CN01"}
+        allowed.AllowGet()
+        Assert.True(allowed.IsRun)
+        Assert.Equal("CL", allowed.ModuleID)
+    End Sub
+
+    <Fact>
+    Public Sub MainWindow_ShowsTheMenuAndOpensACodeInside()
+        Using main As New frmMain
+            main.Show()
+            Assert.Same(main, JS_MainForm)
+            AP_Menu.MenuMdi(New JS_MenuAllow With {.MenuID = "ADB"})
+            Assert.Contains(main.MdiChildren, Function(f) TypeOf f Is AD_frmBranchList)
+        End Using
+    End Sub
+
+End Class
