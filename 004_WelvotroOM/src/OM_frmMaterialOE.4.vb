@@ -489,10 +489,10 @@ L0:
         If BefSave(1) = False Then Exit Sub
         flpTools.Options.CloseOnOuterClick = False
         ' The button tag selects the source. OE1 loads through CM_Load and OE2 through MO_Load,
-        ' both with TransID1 "OO".
+        ' both with TransID1 "OO" (MM's ME screen, which inherits this one: "MO").
         Select Case e.Button.Tag
             Case "OE1"
-                Dim frm As New MM_frmMaterialCMO With {.TransID1 = "OO", .TransID2 = MenuAllow.MenuID, .ObjectID = slkObjectID.Text _
+                Dim frm As New MM_frmMaterialCMO With {.TransID1 = If(MenuAllow.MenuID.StartsWith("M"), "MO", "OO"), .TransID2 = MenuAllow.MenuID, .ObjectID = slkObjectID.Text _
                                                            , .StageID = cmbStageID.Text, .MRowID = txtMRowID.Text _
                                                            , .MODate = cldDocumentDate.DateTime}
                 If frm.ShowDialog(Me) = DialogResult.OK Then
@@ -502,7 +502,7 @@ L0:
                 End If
                 frm = Nothing
             Case "OE2"
-                Dim frm As New MM_frmMaterialGMO With {.TransID1 = "OO", .TransID2 = MenuAllow.MenuID, .ObjectID = slkObjectID.Text _
+                Dim frm As New MM_frmMaterialGMO With {.TransID1 = If(MenuAllow.MenuID.StartsWith("M"), "MO", "OO"), .TransID2 = MenuAllow.MenuID, .ObjectID = slkObjectID.Text _
                                                            , .StageID = cmbStageID.Text, .MRowID = txtMRowID.Text _
                                                            , .MODate = cldDocumentDate.DateTime}
                 If frm.ShowDialog(Me) = DialogResult.OK Then

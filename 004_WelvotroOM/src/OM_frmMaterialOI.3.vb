@@ -450,7 +450,7 @@ ErrLine:
         flpTools.Options.CloseOnOuterClick = False
         Dim frmFind As New MM.MM_frmMaterialGMO With
             {
-                .TransID1 = "OO",
+                .TransID1 = If(MenuAllow.MenuID.StartsWith("M"), "MO", "OO"),
                 .TransID2 = MenuAllow.MenuID,
                 .ObjectID = slkObjectID.Text,
                 .StageID = cmbStageID.Text,

@@ -376,7 +376,7 @@ L0:             CalcQty.IsCalculating = False
                 ' Order lookup needs an item on the row. Without one, nothing happens.
                 If _MItemID.Equals("") Then Exit Sub
                 With New MM.MM_frmMoveGMM
-                    .TransID = "OO"
+                    .TransID = If(MenuAllow.MenuID.StartsWith("M"), "MO", "OO")
                     .ObjectID = slkObjectID.Text
                     .MItemID = _MItemID
                     .MColorID = _MColorID
@@ -728,7 +728,7 @@ L0:             CalcQty.IsCalculating = False
         If BefSave(1) = False Then Exit Sub
         flpTools.Options.CloseOnOuterClick = False
         With New MM_frmMoveGMO
-            .TransID1 = "OO"
+            .TransID1 = If(MenuAllow.MenuID.StartsWith("M"), "MO", "OO")
             .TransID2 = MenuAllow.MenuID
             .ObjectID = slkObjectID.Text
             .StageID = cmbStageID.Text

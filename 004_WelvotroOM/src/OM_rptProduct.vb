@@ -124,7 +124,7 @@ Public Class OM_rptProduct
                 ' @FItemID, through ParaFR.ProductID and ParaFR.ItemID.
                 .SqlParaAdd("@RItemID", ParaFR.ProductID)
                 .SqlParaAdd("@FItemID", ParaFR.ItemID)
-                .SqlParaAdd("@iTrans", 3)
+                .SqlParaAdd("@iTrans", If(MenuAllow.MenuID.StartsWith("M"), 2, 3))
                 .SqlParaAdd("@IsBranch", ParaFR.IsBranch)
                 .SqlParaAdd("@IsReturn", ParaFR.IsReturn)
                 .SqlParaAdd("@CreatorID", ParaFR.CreatorID)
@@ -170,7 +170,7 @@ Public Class OM_rptProduct
             .Listed.MenuID = MenuAllow.MenuID
             .Listed.ListID = "MO"
             .Listed.FilterID = "MO"
-            .Listed.Except = "(TransID='OO')"
+            .Listed.Except = "(TransID='" & If(MenuAllow.MenuID.StartsWith("M"), "MO", "OO") & "')"
         End With
         With Me.AP_ObjListed1
             .Listed.SessionID = ParaFR.SessionID

@@ -85,7 +85,7 @@ Public Module HI_Menu
 #Region "Language"
     Public Sub LangGet()
         Dim _Asm As Assembly
-        _Asm = Assembly.Load("Welvotro.HT")
+        _Asm = Assembly.Load("Welvotro.HI")
         ' Only types whose direct base class is JS_Form are instantiated. A failure in one form is
         ' swallowed, but a False from LangDel or LangSave ends the whole pass.
         For Each _Type In _Asm.GetTypes

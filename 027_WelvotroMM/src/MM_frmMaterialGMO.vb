@@ -12,6 +12,12 @@ Public Class MM_frmMaterialGMO
     Public Property MRowID As String
     Public Property MODate As Date
     Private Property List As New MM_clsMaterialGet
+    ''' <summary>TransID1 "IS"/"IR" picks requisitions (MM_frmMaterialGIS/GIR): no stage, dated by DocumentDate, numbered by RSID.</summary>
+    Private ReadOnly Property IsRequire As Boolean
+        Get
+            Return TransID1 = "IS" OrElse TransID1 = "IR"
+        End Get
+    End Property
 #End Region
 
 #Region "Create"
@@ -64,7 +70,7 @@ Public Class MM_frmMaterialGMO
         With JS_FindBar1
             .IsLockNoneFind = False
             .FindDefaultAdd(FWhere)
-            .FindDefaultAdd(FMRowID)
+            If Not IsRequire Then .FindDefaultAdd(FMRowID)
 
             ' The opening "((" is closed by the "))" at the end of the next two lines, so keep the
             ' parentheses balanced when adding conditions. Only approved (iApp>=3), open orders of
@@ -85,7 +91,7 @@ Public Class MM_frmMaterialGMO
             ' This date filter is applied in the grid after binding, so orders dated after MODate
             ' are loaded but hidden.
             .ActiveFilterCriteria = DevExpress.Data.Filtering.
-                    CriteriaOperator.Parse("[OrderDate] <= ?",
+                    CriteriaOperator.Parse(If(IsRequire, "[DocumentDate] <= ?", "[OrderDate] <= ?"),
                                        MODate)
         End With
 
@@ -164,7 +170,7 @@ Public Class MM_frmMaterialGMO
 
             ' This is overwritten on each pass, so after the loop it holds the MOID of the last
             ' selected row.
-            MenuAllow.EntryID = Row.Item("MOID")
+            MenuAllow.EntryID = Row.Item(If(IsRequire, "RSID", "MOID"))
         Next
         Return ItemList.DataSave()
     End Function

@@ -20,3 +20,11 @@ Public Class XmlData
         ds.WriteXml(fileName, XmlWriteMode.WriteSchema)
     End Sub
 End Class
+
+''' <summary>A screen's state, as QC's screens set it: empty, viewing, adding, editing.</summary>
+Public Enum StatusS As Byte
+    Empt = 0
+    Bine = 1
+    Addn = 2
+    Edit = 3
+End Enum

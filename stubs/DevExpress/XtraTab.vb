@@ -325,6 +325,9 @@ Namespace DevExpress.XtraTab.Buttons
             If sa IsNot Nothing Then Me.Appearance = sa
             Me.ToolTip = toolTip : Me.Tag = tag : Me.SuperTip = superTip
         End Sub
+        Public Sub New(kind As XtraEditors.Controls.ButtonPredefines, caption As String, width As Integer, enabled As Boolean, visible As Boolean, imageLocation As XtraEditors.ImageLocation, image As Image, appearance As AppearanceObject, toolTip As String, tag As Object, superTip As SuperToolTip, enableImageTransparency As Boolean)
+            Me.New(kind, caption, width, enabled, visible, New XtraEditors.Controls.EditorButtonImageOptions With {.Image = image}, appearance, toolTip, tag, superTip)
+        End Sub
         Public Sub New(kind As XtraEditors.Controls.ButtonPredefines, caption As String, width As Integer, enabled As Boolean, visible As Boolean, imageOptions As XtraEditors.Controls.EditorButtonImageOptions, appearance As AppearanceObject, appearanceHovered As AppearanceObject, appearancePressed As AppearanceObject, appearanceDisabled As AppearanceObject, toolTip As String, tag As Object, superTip As SuperToolTip)
             Me.New(kind, caption, width, enabled, visible, imageOptions, appearance, toolTip, tag, superTip)
         End Sub
