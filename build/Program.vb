@@ -28,6 +28,7 @@ Module Program
         Public ImportList As New List(Of String)
         Public References As New List(Of String)
         Public Packages As New List(Of String)
+        Public Content As New List(Of String)
         Public Removed As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
         Public Files As New List(Of String)
         Public Trees As New List(Of SyntaxTree)
@@ -121,6 +122,7 @@ Module Program
                     Dim inc = el.Attribute("Include")?.Value
                     Select Case el.Name.LocalName
                         Case "Import" : If inc IsNot Nothing Then p.ImportList.Add(inc)
+                        Case "Content" : p.Content.Add(inc)
                         Case "Reference" : p.References.Add(inc)
                         Case "PackageReference" : p.Packages.Add(inc)
                         Case "Compile"
@@ -307,6 +309,9 @@ Module Program
                                         Dim result = p.Final.Emit(stream, manifestResources:=p.Resources)
                                         If Not result.Success Then Throw New Exception(p.Name & ": " & String.Join(Environment.NewLine, result.Diagnostics))
                                     End Using
+                                    For Each c In p.Content
+                                        File.Copy(Path.Combine(p.Dir, c), Path.Combine(outDir, Path.GetFileName(c)), True)
+                                    Next
                                     Dim config = Path.Combine(p.Dir, "App.config")
                                     If File.Exists(config) Then File.Copy(config, Path.Combine(outDir, p.AssemblyName & ext & ".config"), True)
                                 End Sub)

@@ -17,6 +17,7 @@ Public Class Session
 
     ''' <summary>Saves a new user through AD_clsUserList, as the user list screen does.</summary>
     Public Shared Function UserAdd(userID As String, password As String, isAdmin As Boolean) As AD_clsUserList
+        Call New AD_clsUserList With {.UserID = userID}.ListDel()
         Dim users As New AD_clsUserList With {.UserPass = password, .iSave = 2}
         users.ListLoad("")
         Dim row = users.ListAdd()

@@ -69,7 +69,7 @@ Public Class JS_MsgShow
             lblWelvotro.Text = "CÔNG TY TNHH PHẦN MỀM WELVOTRO"
             lblWelvotro.Text &= vbNewLine & "Số 2 đường Mẫu, Phường Mẫu, Tp.HCM"
             lblWelvotro.Text &= vbNewLine & "Tel: (0000) 000 000 - Email: info@company-b.example"
-            picLogo.Image = Image.FromFile(String.Format("{0}\Welvotro.png", My.Application.Info.DirectoryPath))
+            picLogo.Image = Image.FromFile(IO.Path.Combine(My.Application.Info.DirectoryPath, "Welvotro.png"))
         End If
 
         ' Button must be set before Load runs; any other value leaves both buttons visible.
