@@ -19,6 +19,23 @@ Public Class DataLayerTests
     End Sub
 
     <Fact>
+    Public Sub TableSave_SavesAddedAndChangedRowsAndDeletesDeletedOnes()
+        Dim setup As New AP_clsAutoSetup
+        setup.DataLoad()
+        For Each id In {"TRUN1", "TRUN2"}
+            setup.DataList.Rows.Add(id, "A1")
+        Next
+        Assert.True(setup.DataSave())
+        setup.DataLoad()
+        setup.DataList.Select("RunID='TRUN1'")(0)("AutoID") = "B2"
+        setup.DataList.Select("RunID='TRUN2'")(0).Delete()
+        Assert.True(setup.DataSave())
+        setup.DataLoad()
+        Assert.Equal("B2", setup.DataList.Select("RunID='TRUN1'")(0)("AutoID"))
+        Assert.Empty(setup.DataList.Select("RunID='TRUN2'"))
+    End Sub
+
+    <Fact>
     Public Sub FailingCall_ReturnsNothingOrFalse()
         With JS_SVR
             .SqlCmdType = CommandType.StoredProcedure

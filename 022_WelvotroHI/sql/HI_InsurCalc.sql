@@ -54,7 +54,7 @@ BEGIN
            b.CalcJL AS AmtCalcJL, ROUND(b.CalcJL * st.PercentJL1 / 100, 0) AS AmtEmpJL, ROUND(b.CalcJL * st.PercentJL2 / 100, 0) AS AmtComJL,
            b.CalcUF AS AmtCalcUF, ROUND(b.CalcUF * st.PercentUF1 / 100, 0) AS AmtEmpUF, ROUND(b.CalcUF * st.PercentUF2 / 100, 0) AS AmtComUF
       FROM (SELECT e.EmpRowID, e.EmpID, e.EmpName, e.BranchID3 AS BranchID, IFNULL(t.InsurDay, 0) AS WorkDay,
-                   IFNULL(s.SalaryInsur, 0) AS SalaryInsur, 0.00 AS AllowInsur,
+                   IFNULL(s.SalaryInsur, 0) AS SalaryInsur, CAST(0 AS DECIMAL(18,2)) AS AllowInsur,
                    IF(IFNULL(s.IsSI, 0), LEAST(IFNULL(s.SalaryInsur, 0), IFNULL(t.SalaryMaxSI, 0)), 0) AS CalcSI,
                    IF(IFNULL(s.IsHI, 0), LEAST(IFNULL(s.SalaryInsur, 0), IFNULL(t.SalaryMaxHI, 0)), 0) AS CalcHI,
                    IF(IFNULL(s.IsJL, 0), LEAST(IFNULL(s.SalaryInsur, 0), IFNULL(t.SalaryMaxJL, 0)), 0) AS CalcJL,
@@ -147,7 +147,7 @@ BEGIN
     CALL HI_spInsurCalc_Tmp(IFNULL(BranchID, ''), PeriodID);
     SELECT i.EmpRowID, i.EmpID, i.EmpName, i.WorkDay, i.SalaryInsur, i.AllowInsur, i.AmtCalcSI, i.AmtEmpSI, i.AmtComSI, i.AmtCalcHI, i.AmtEmpHI,
            i.AmtComHI, i.AmtCalcJL, i.AmtEmpJL, i.AmtComJL, i.AmtCalcUF, i.AmtEmpUF, i.AmtComUF
-      FROM HI_tmpInsur i WHERE IFNULL(BranchID, '') <> '' ORDER BY i.EmpID;
+      FROM HI_tmpInsur i ORDER BY i.EmpID;
     DROP TEMPORARY TABLE IF EXISTS HI_tmpInsur;
 END //
 
