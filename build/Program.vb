@@ -226,11 +226,22 @@ Module Program
         Dim objDir = Path.Combine(p.Dir, "obj", "resources")
         Directory.CreateDirectory(objDir)
         Dim pending As New List(Of String)
+        Dim own As New Dictionary(Of String, List(Of XElement))
         For Each resx In Directory.GetFiles(p.Dir, "*.resx", SearchOption.AllDirectories)
             Dim name = ManifestName(p, resx)
             Dim output = Path.Combine(objDir, name)
             If Not File.Exists(output) OrElse File.GetLastWriteTimeUtc(output) < File.GetLastWriteTimeUtc(resx) Then
-                pending.Add($"""{resx}"",""{output}""")
+                ' Values of the program's own types (a blank image list) are written here, not by resgen.
+                Dim doc = XDocument.Load(resx)
+                Dim programs = doc.Root.Elements("data").Where(Function(d) If(CStr(d.Element("comment")), "").StartsWith("Welvotro.")).ToList()
+                Dim source = resx
+                If programs.Count > 0 Then
+                    programs.ForEach(Sub(d) d.Remove())
+                    source = output & ".resx"
+                    doc.Save(source)
+                    own(output) = programs
+                End If
+                pending.Add($"""{source}"",""{output}""")
             End If
             p.Resources.Add(New ResourceDescription(name, Function() File.OpenRead(output), True))
         Next
@@ -240,6 +251,43 @@ Module Program
             proc.StandardOutput.ReadToEnd()
             proc.WaitForExit()
             If proc.ExitCode <> 0 Then Throw New Exception("resgen failed in " & p.Name)
+        End Using
+        For Each entry In own
+            AddOwnValues(entry.Key, entry.Value)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Adds to a .resources file each value that a class of the program makes (the data's comment:
+    ''' "Class, Assembly") from the one Integer field Count that the .resx gives, written in the
+    ''' binary form the .NET Framework's formatter reads such an object from, as the data's type.
+    ''' </summary>
+    Private Sub AddOwnValues(output As String, values As List(Of XElement))
+        Dim entries As New List(Of (Name As String, Type As String, Data As Byte()))
+        Using reader As New Resources.ResourceReader(output)
+            Dim e = reader.GetEnumerator()
+            While e.MoveNext()
+                Dim typeName As String = Nothing, data As Byte() = Nothing
+                reader.GetResourceData(CStr(e.Key), typeName, data)
+                entries.Add((CStr(e.Key), typeName, data))
+            End While
+        End Using
+        For Each d In values
+            Dim parts = CStr(d.Element("comment")).Split(","c).Select(Function(x) x.Trim()).ToArray()
+            Dim assembly = parts(1) & ", Version=0.0.0.0, Culture=neutral, PublicKeyToken=null"
+            Using ms As New MemoryStream(), w As New BinaryWriter(ms)
+                w.Write(CByte(0)) : w.Write(1) : w.Write(-1) : w.Write(1) : w.Write(0)
+                w.Write(CByte(12)) : w.Write(2) : w.Write(assembly)
+                w.Write(CByte(5)) : w.Write(1) : w.Write(parts(0)) : w.Write(1) : w.Write("Count")
+                w.Write(CByte(0)) : w.Write(CByte(8)) : w.Write(2) : w.Write(CInt(CStr(d.Element("value"))))
+                w.Write(CByte(11))
+                entries.Add((CStr(d.Attribute("name")), CStr(d.Attribute("type")), ms.ToArray()))
+            End Using
+        Next
+        Using writer As New Resources.ResourceWriter(output)
+            For Each x In entries
+                writer.AddResourceData(x.Name, x.Type, x.Data)
+            Next
         End Using
     End Sub
 

@@ -28,21 +28,11 @@ Public Class StartTests
         Assert.Equal("CL", allowed.ModuleID)
     End Sub
 
-    <Fact(Skip:="AD_ucMenu's designer names the images of its image lists, which the blank .resx can't hold under Mono (an ImageListStreamer can't be serialized there)")>
+    <Fact>
     Public Sub MainWindow_ShowsTheMenuAndOpensACodeInside()
         Using main As New frmMain
             main.Show()
             Assert.Same(main, JS_MainForm)
-            Welvotro.AP.AP_Menu.MenuMdi(New JS_MenuAllow With {.MenuID = "ADB"})
-            Assert.Contains(main.MdiChildren, Function(f) TypeOf f Is AD_frmBranchList)
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub MenuCode_OpensItsScreenInsideTheMainWindow()
-        Using main As New DevExpress.XtraEditors.XtraForm With {.IsMdiContainer = True}
-            main.Show()
-            JS_MainForm = main
             JS_dtAllow = Nothing
             Welvotro.AP.AP_Menu.MenuMdi(New JS_MenuAllow With {.MenuID = "ADB"})
             Assert.Contains(main.MdiChildren, Function(f) TypeOf f Is AD_frmBranchList)
