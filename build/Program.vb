@@ -30,7 +30,6 @@ Module Program
         Public Packages As New List(Of String)
         Public Content As New List(Of String)
         Public Removed As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
-        Public Files As New List(Of String)
         Public Trees As New List(Of SyntaxTree)
         Public Resources As New List(Of ResourceDescription)
         Public Options As VisualBasicCompilationOptions
@@ -202,7 +201,6 @@ Module Program
             Dim r = Rel(p, file)
             If r.StartsWith("obj/") OrElse r.StartsWith("bin/") Then Continue For
             If Not allFiles AndAlso p.Removed.Contains(r) Then Continue For
-            p.Files.Add(file)
             p.Trees.Add(VisualBasicSyntaxTree.ParseText(IO.File.ReadAllText(file), parseOptions, file, System.Text.Encoding.UTF8))
         Next
         p.Options = New VisualBasicCompilationOptions(

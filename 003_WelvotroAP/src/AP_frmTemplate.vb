@@ -47,6 +47,9 @@ Public Class AP_frmTemplate
     End Function
 
     Private Sub Me_Load(sender As Object, e As EventArgs) Handles Me.Load
+        ' AP_Menu opens TEMP2 without the rights check: the login's rights on the menu are read here.
+        MenuAllow.UserID = JS_Common.JS_LoginID
+        MenuAllow.AllowGet()
         GridView()
         DataFind()
         DataBind()

@@ -12,6 +12,9 @@ Public Class AP_rptTemplate
     Public Property ParaFR As New JS_ParaFR
 
     Private Sub Me_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' AP_Menu opens TEMP1 without the rights check: the login's rights on the menu (IsPrt) are read here.
+        MenuAllow.UserID = JS_Common.JS_LoginID
+        MenuAllow.AllowGet()
         AP_PeriodDate1.DataLoad()
         GridView()
     End Sub

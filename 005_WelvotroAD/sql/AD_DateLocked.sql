@@ -5,6 +5,7 @@ CREATE TABLE AD_tblTransList (
     TransName1 VARCHAR(200) NOT NULL DEFAULT '',
     TransName2 VARCHAR(200) NOT NULL DEFAULT '',
     ModuleID   VARCHAR(10)  NOT NULL DEFAULT '',
+    IsTrans    BOOLEAN      NOT NULL DEFAULT 1,
     iRow       INT          NOT NULL DEFAULT 0
 );
 
@@ -96,7 +97,7 @@ END //
 -- Every transaction with its setup (the defaults where none is saved).
 CREATE PROCEDURE AD_spTransSetup_Load(IN LangID VARCHAR(5))
 BEGIN
-    SELECT t.TransID, IF(LangID = 'EG' AND t.TransName2 <> '', t.TransName2, t.TransName1) AS TransName, t.ModuleID,
+    SELECT t.TransID, IF(LangID = 'EG' AND t.TransName2 <> '', t.TransName2, t.TransName1) AS TransName, t.ModuleID, t.IsTrans,
            IFNULL(s.CodeID, '') AS CodeID, IFNULL(s.iData, 1) AS iData, IFNULL(s.IsAuto, TRUE) AS IsAuto, IFNULL(s.IsApp, TRUE) AS IsApp,
            IFNULL(s.iMsg, 1) AS iMsg, IFNULL(s.iLoad, 0) AS iLoad, IFNULL(s.iInherit, 0) AS iInherit, IFNULL(s.AutoText, '') AS AutoText
       FROM AD_tblTransList t

@@ -240,6 +240,20 @@ Namespace DevExpress.XtraEditors
         Inherits BaseEdit
         Private ReadOnly _pic As PictureBox
         Public Event ImageChanged As EventHandler
+        ' Mono's Binding ignores formattingEnabled, so a NULL picture column bound to Image would throw: DBNull converts to Nothing.
+        Shared Sub New()
+            TypeDescriptor.AddAttributes(GetType(DBNull), New TypeConverterAttribute(GetType(DBNullImageConverter)))
+        End Sub
+        Private Class DBNullImageConverter
+            Inherits TypeConverter
+            Public Overrides Function CanConvertTo(context As ITypeDescriptorContext, destinationType As Type) As Boolean
+                Return GetType(Image).IsAssignableFrom(destinationType) OrElse MyBase.CanConvertTo(context, destinationType)
+            End Function
+            Public Overrides Function ConvertTo(context As ITypeDescriptorContext, culture As Globalization.CultureInfo, value As Object, destinationType As Type) As Object
+                If GetType(Image).IsAssignableFrom(destinationType) Then Return Nothing
+                Return MyBase.ConvertTo(context, culture, value, destinationType)
+            End Function
+        End Class
         Public Sub New()
             _pic = New PictureBox With {.Dock = DockStyle.Fill, .SizeMode = PictureBoxSizeMode.Zoom}
             Controls.Add(_pic)

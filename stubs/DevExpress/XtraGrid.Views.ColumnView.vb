@@ -525,6 +525,15 @@ Namespace DevExpress.XtraGrid.Views.Base
             m_syncing = True
             Try
                 w = dc.GetPreferredWidth(DataGridViewAutoSizeColumnMode.AllCells, True)
+                ' Mono answers next to nothing here: measure the header and the first rows' text instead.
+                If w < 20 Then
+                    Dim g = dc.DataGridView
+                    w = TextRenderer.MeasureText(dc.HeaderText, g.Font).Width
+                    For Each r As DataGridViewRow In g.Rows.Cast(Of DataGridViewRow)().Take(200)
+                        w = Math.Max(w, TextRenderer.MeasureText(Convert.ToString(r.Cells(dc.Index).FormattedValue), g.Font).Width)
+                    Next
+                    w += 12
+                End If
                 If c.MaxWidth > 0 Then w = Math.Min(w, c.MaxWidth)
                 w = Math.Max(w, c.MinWidth)
                 dc.Width = w
