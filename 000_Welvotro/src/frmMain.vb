@@ -22,6 +22,13 @@ Public Class frmMain
         End Set
     End Property
 
+    ''' <summary>JS_GridView sets this, late bound, to the sum of the cells selected in a grid.</summary>
+    Public WriteOnly Property SetSum As Decimal
+        Set(value As Decimal)
+            lblSum.Text = value.ToString("#,##0.##")
+        End Set
+    End Property
+
     Public Sub ShowTask(task As AP_clsTasks)
         Dim uc As New AP_ucTask With {.Task = task}
         SideShow(uc)

@@ -77,6 +77,7 @@ Partial Class AP_frmTemplate
         '
         Me.txtTemplateID.EditValue = ""
         Me.txtTemplateID.EnterMoveNextControl = True
+        Me.txtTemplateID.IsCanEdit = True
         Me.txtTemplateID.Location = New System.Drawing.Point(117, 10)
         Me.txtTemplateID.Name = "txtTemplateID"
         Me.txtTemplateID.Size = New System.Drawing.Size(260, 20)
@@ -94,6 +95,7 @@ Partial Class AP_frmTemplate
         '
         Me.txtTemplateName.EditValue = ""
         Me.txtTemplateName.EnterMoveNextControl = True
+        Me.txtTemplateName.IsCanEdit = True
         Me.txtTemplateName.Location = New System.Drawing.Point(117, 36)
         Me.txtTemplateName.Name = "txtTemplateName"
         Me.txtTemplateName.Size = New System.Drawing.Size(260, 20)
@@ -110,6 +112,7 @@ Partial Class AP_frmTemplate
         'cldEntryDate
         '
         Me.cldEntryDate.EnterMoveNextControl = True
+        Me.cldEntryDate.IsCanEdit = True
         Me.cldEntryDate.Location = New System.Drawing.Point(117, 62)
         Me.cldEntryDate.Name = "cldEntryDate"
         Me.cldEntryDate.Size = New System.Drawing.Size(260, 20)
@@ -126,6 +129,7 @@ Partial Class AP_frmTemplate
         'calAmount
         '
         Me.calAmount.EnterMoveNextControl = True
+        Me.calAmount.IsCanEdit = True
         Me.calAmount.Location = New System.Drawing.Point(507, 10)
         Me.calAmount.Name = "calAmount"
         Me.calAmount.Size = New System.Drawing.Size(260, 20)
@@ -143,6 +147,7 @@ Partial Class AP_frmTemplate
         '
         Me.txtRemark.EditValue = ""
         Me.txtRemark.EnterMoveNextControl = True
+        Me.txtRemark.IsCanEdit = True
         Me.txtRemark.Location = New System.Drawing.Point(507, 36)
         Me.txtRemark.Name = "txtRemark"
         Me.txtRemark.Size = New System.Drawing.Size(260, 20)

@@ -154,6 +154,7 @@ Partial Class AD_frmDataList
         '
         Me.txtCustomerID.EditValue = ""
         Me.txtCustomerID.EnterMoveNextControl = True
+        Me.txtCustomerID.IsCanEdit = True
         Me.txtCustomerID.Location = New System.Drawing.Point(117, 10)
         Me.txtCustomerID.Name = "txtCustomerID"
         Me.txtCustomerID.Size = New System.Drawing.Size(260, 20)
@@ -171,6 +172,7 @@ Partial Class AD_frmDataList
         '
         Me.txtSqlData.EditValue = ""
         Me.txtSqlData.EnterMoveNextControl = True
+        Me.txtSqlData.IsCanEdit = True
         Me.txtSqlData.Location = New System.Drawing.Point(117, 36)
         Me.txtSqlData.Name = "txtSqlData"
         Me.txtSqlData.Size = New System.Drawing.Size(260, 20)
@@ -188,6 +190,7 @@ Partial Class AD_frmDataList
         '
         Me.txtObjData.EditValue = ""
         Me.txtObjData.EnterMoveNextControl = True
+        Me.txtObjData.IsCanEdit = True
         Me.txtObjData.Location = New System.Drawing.Point(117, 62)
         Me.txtObjData.Name = "txtObjData"
         Me.txtObjData.Size = New System.Drawing.Size(260, 20)
@@ -204,6 +207,7 @@ Partial Class AD_frmDataList
         'cldExpDate
         '
         Me.cldExpDate.EnterMoveNextControl = True
+        Me.cldExpDate.IsCanEdit = True
         Me.cldExpDate.Location = New System.Drawing.Point(507, 10)
         Me.cldExpDate.Name = "cldExpDate"
         Me.cldExpDate.Size = New System.Drawing.Size(260, 20)
@@ -221,6 +225,7 @@ Partial Class AD_frmDataList
         '
         Me.txtBakFolder.EditValue = ""
         Me.txtBakFolder.EnterMoveNextControl = True
+        Me.txtBakFolder.IsCanEdit = True
         Me.txtBakFolder.Location = New System.Drawing.Point(507, 36)
         Me.txtBakFolder.Name = "txtBakFolder"
         Me.txtBakFolder.Size = New System.Drawing.Size(260, 20)
@@ -238,6 +243,7 @@ Partial Class AD_frmDataList
         '
         Me.txtRemark.EditValue = ""
         Me.txtRemark.EnterMoveNextControl = True
+        Me.txtRemark.IsCanEdit = True
         Me.txtRemark.Location = New System.Drawing.Point(507, 62)
         Me.txtRemark.Name = "txtRemark"
         Me.txtRemark.Size = New System.Drawing.Size(260, 20)
