@@ -201,6 +201,7 @@ Namespace DevExpress.XtraGrid.Views.Base
                     AddHandler bs.CurrencyManager.ListChanged, AddressOf BindingSource_ListReset
                 End If
                 If m_list IsNot Nothing Then g.DataSource = m_list
+                If TypeOf m_list Is BindingSource Then ClampFirst(CType(m_list, BindingSource).CurrencyManager)
                 If m_retiredDv IsNot Nothing Then m_retiredDv.Dispose() : m_retiredDv = Nothing
             Catch ex As Exception
             Finally
@@ -214,6 +215,20 @@ Namespace DevExpress.XtraGrid.Views.Base
         Private Shared Sub BindingSource_ListReset(sender As Object, e As ListChangedEventArgs)
             Dim cm As CurrencyManager = CType(sender, CurrencyManager)
             If e.ListChangedType = ListChangedType.Reset AndAlso cm.Position >= cm.Count Then cm.Position = cm.Count - 1
+        End Sub
+
+        ' Mono's CurrencyManager tells of a new list before it brings a position past the list's end back
+        ' into it, and the DataGridView then throws: a handler put ahead of the grid's brings it back first.
+        Private Shared Sub ClampFirst(cm As CurrencyManager)
+            Dim f = GetType(CurrencyManager).GetField("ListChanged", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            If f Is Nothing Then Return
+            Dim mine As ListChangedEventHandler = AddressOf ClampPosition
+            f.SetValue(cm, [Delegate].Combine(mine, [Delegate].Remove(CType(f.GetValue(cm), [Delegate]), mine)))
+        End Sub
+
+        Private Shared Sub ClampPosition(sender As Object, e As ListChangedEventArgs)
+            Dim cm As CurrencyManager = CType(sender, CurrencyManager)
+            If cm.Position >= cm.Count Then cm.Position = cm.Count - 1
         End Sub
 
         ' The selector column that check-box row selection adds at the left.

@@ -1,0 +1,40 @@
+-- The codes a report's picker offers (from the catalog CL_tblIDMap names for the list) and those picked for a session.
+CREATE TABLE CZ_tblPrintListed (
+    SessionID   VARCHAR(50) NOT NULL,
+    ListID      VARCHAR(20) NOT NULL,
+    PrintID     VARCHAR(30) NOT NULL,
+    UserID      VARCHAR(20) NOT NULL DEFAULT '',
+    MenuID      VARCHAR(10) NOT NULL DEFAULT '',
+    PRIMARY KEY (SessionID, ListID, PrintID)
+);
+
+DELIMITER //
+
+CREATE PROCEDURE CZ_spPrintListed_Find(IN FilterID VARCHAR(20), IN MenuID VARCHAR(10), IN UserID VARCHAR(20), IN `Where` TEXT)
+BEGIN
+    DECLARE t VARCHAR(64); DECLARE k VARCHAR(64); DECLARE n VARCHAR(64);
+    SELECT m.TblName, m.KeyName, IF(m.NameCol = '', m.KeyName, m.NameCol) INTO t, k, n FROM CL_tblIDMap m WHERE m.CLID = FilterID;
+    IF t IS NULL THEN
+        SELECT CAST('' AS CHAR(30)) AS PrintID, CAST('' AS CHAR(200)) AS PrintName, FALSE AS IsSelected FROM DUAL WHERE 1 = 0;
+    ELSE
+        SET @CZ_sql = CONCAT('SELECT CAST(', k, ' AS CHAR(30)) AS PrintID, ', n, ' AS PrintName, FALSE AS IsSelected FROM ', t, ' ',
+                             IFNULL(`Where`, ''), ' ORDER BY 1');
+        PREPARE CZ_stmt FROM @CZ_sql;
+        EXECUTE CZ_stmt;
+        DEALLOCATE PREPARE CZ_stmt;
+    END IF;
+END //
+
+CREATE PROCEDURE CZ_spPrintListed_Del(IN ListID VARCHAR(20), IN SessionID VARCHAR(50))
+BEGIN
+    DELETE p FROM CZ_tblPrintListed p WHERE p.ListID = ListID AND p.SessionID = SessionID;
+END //
+
+CREATE PROCEDURE CZ_spPrintListed_Save(IN SessionID VARCHAR(50), IN UserID VARCHAR(20), IN MenuID VARCHAR(10), IN ListID VARCHAR(20),
+    IN PrintID VARCHAR(30), IN iSelected TINYINT, IN IsSelected BOOLEAN)
+BEGIN
+    INSERT IGNORE INTO CZ_tblPrintListed (SessionID, ListID, PrintID, UserID, MenuID)
+    VALUES (SessionID, ListID, IFNULL(PrintID, ''), IFNULL(UserID, ''), IFNULL(MenuID, ''));
+END //
+
+DELIMITER ;
