@@ -44,7 +44,7 @@ END //
 CREATE PROCEDURE AP_rptTemplate(IN SessionID VARCHAR(20), IN BranchID VARCHAR(10), IN Date1 DATE, IN Date2 DATE,
     IN IsReturn BOOLEAN, IN OutputName VARCHAR(50))
 BEGIN
-    SET @AP_tmp = CONCAT('`z', REPLACE(OutputName, '`', ''), '_AP_tmpTemplate`');
+    SET @AP_tmp = CONCAT('`z', REPLACE(IFNULL(OutputName, ''), '`', ''), '_AP_tmpTemplate`');
     SET @AP_sql = CONCAT('DROP TABLE IF EXISTS ', @AP_tmp);
     PREPARE AP_stmt FROM @AP_sql; EXECUTE AP_stmt; DEALLOCATE PREPARE AP_stmt;
     SET @AP_sql = CONCAT('CREATE TABLE ', @AP_tmp, ' AS SELECT t.TemplateID, t.TemplateName, t.EntryDate, t.Amount, t.Remark, t.BranchID ',

@@ -97,7 +97,7 @@ CREATE PROCEDURE AD_spPeriodList(IN iRange TINYINT, IN iPeriodic TINYINT)
 BEGIN
     SELECT p.PeriodID, p.PeriodName, p.Date1, p.Date2
       FROM AD_tblPeriodList p
-     WHERE p.iPeriodic = IFNULL(iPeriodic, 1) AND (IFNULL(iRange, 0) = 0 OR YEAR(p.Date1) >= YEAR(CURDATE()) - iRange)
+     WHERE (IFNULL(iPeriodic, 0) = 0 OR p.iPeriodic = iPeriodic) AND (IFNULL(iRange, 0) = 0 OR YEAR(p.Date1) >= YEAR(CURDATE()) - iRange)
      ORDER BY p.PeriodID;
 END //
 

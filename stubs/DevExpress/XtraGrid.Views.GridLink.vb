@@ -193,13 +193,6 @@ Namespace DevExpress.XtraGrid.Views.Base
             Try
                 If g.IsCurrentCellInEditMode Then g.CancelEdit()
                 g.DataSource = Nothing
-                ' Mono's CurrencyManager tells of a new list before it moves a position past its end back
-                ' into it, and the DataGridView then throws: a handler ahead of the grid's moves it first.
-                Dim bs As BindingSource = TryCast(m_list, BindingSource)
-                If bs IsNot Nothing Then
-                    RemoveHandler bs.CurrencyManager.ListChanged, AddressOf BindingSource_ListReset
-                    AddHandler bs.CurrencyManager.ListChanged, AddressOf BindingSource_ListReset
-                End If
                 If m_list IsNot Nothing Then g.DataSource = m_list
                 If TypeOf m_list Is BindingSource Then ClampFirst(CType(m_list, BindingSource).CurrencyManager)
                 If m_retiredDv IsNot Nothing Then m_retiredDv.Dispose() : m_retiredDv = Nothing
@@ -210,11 +203,6 @@ Namespace DevExpress.XtraGrid.Views.Base
             m_layoutDirty = True
             HookCurrency()
             EnsureSynced()
-        End Sub
-
-        Private Shared Sub BindingSource_ListReset(sender As Object, e As ListChangedEventArgs)
-            Dim cm As CurrencyManager = CType(sender, CurrencyManager)
-            If e.ListChangedType = ListChangedType.Reset AndAlso cm.Position >= cm.Count Then cm.Position = cm.Count - 1
         End Sub
 
         ' Mono's CurrencyManager tells of a new list before it brings a position past the list's end back
@@ -228,7 +216,8 @@ Namespace DevExpress.XtraGrid.Views.Base
 
         Private Shared Sub ClampPosition(sender As Object, e As ListChangedEventArgs)
             Dim cm As CurrencyManager = CType(sender, CurrencyManager)
-            If cm.Position >= cm.Count Then cm.Position = cm.Count - 1
+            Dim f = GetType(CurrencyManager).GetField("listposition", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            If f IsNot Nothing AndAlso cm.Position >= cm.Count Then f.SetValue(cm, cm.Count - 1)
         End Sub
 
         ' The selector column that check-box row selection adds at the left.
