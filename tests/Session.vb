@@ -26,4 +26,56 @@ Public Class Session
         users.UserID = userID
         Return users
     End Function
+
+    ''' <summary>Opens a menu code in a new main window, as its menu does, and returns the screen.</summary>
+    Public Shared Function Open(code As String) As Form
+        For Each old In Application.OpenForms.Cast(Of Form).ToArray()
+            old.Dispose()
+        Next
+        Dim main As New frmMain
+        main.Show()
+        JS_dtAllow = Nothing
+        Welvotro.AP.AP_Menu.MenuMdi(New JS_MenuAllow With {.MenuID = code})
+        Application.DoEvents()
+        Return main.MdiChildren.Single()
+    End Function
+
+    ''' <summary>A control or component of a screen by its designer name.</summary>
+    Public Shared Function Find(Of T)(screen As Control, name As String) As T
+        Dim found = screen.Controls.Find(name, True)
+        If found.Length > 0 Then Return CType(CObj(found(0)), T)
+        Dim member = screen.GetType().GetProperty(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic)
+        If member Is Nothing Then Throw New ArgumentException(name & " is not on " & screen.Name)
+        Return CType(member.GetValue(screen), T)
+    End Function
+
+    ''' <summary>Types a value into a box of the screen and leaves it, as the user does: its bindings take the value.</summary>
+    Public Shared Sub Enter(screen As Control, box As String, value As Object)
+        Dim ctl = Find(Of Control)(screen, box)
+        Dim edit = ctl.GetType().GetProperty("EditValue")
+        If edit Is Nothing Then ctl.Text = CStr(value) Else edit.SetValue(ctl, value)
+        For Each b As Binding In ctl.DataBindings
+            b.WriteValue()
+        Next
+    End Sub
+
+    ''' <summary>Presses a button of the screen (the action bar's btnAdd, btnSave, ...) as the user does.</summary>
+    Public Shared Sub Press(screen As Control, button As String)
+        Dim pressed = Find(Of Button)(screen, button)
+        Assert.True(pressed.Enabled AndAlso pressed.Visible, button & " can't be pressed")
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(pressed, {EventArgs.Empty})
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Answers every dialog or message box that opens, until disposed, as a user pressing that button.</summary>
+    Public Shared Function Answer(result As DialogResult) As IDisposable
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   For Each f In Application.OpenForms.Cast(Of Form).ToArray()
+                                       If f.Modal Then f.DialogResult = result
+                                   Next
+                               End Sub
+        timer.Start()
+        Return timer
+    End Function
 End Class

@@ -30,13 +30,10 @@ Public Class StartTests
 
     <Fact>
     Public Sub MainWindow_ShowsTheMenuAndOpensACodeInside()
-        Using main As New frmMain
-            main.Show()
-            Assert.Same(main, JS_MainForm)
-            JS_dtAllow = Nothing
-            Welvotro.AP.AP_Menu.MenuMdi(New JS_MenuAllow With {.MenuID = "ADB"})
-            Assert.Contains(main.MdiChildren, Function(f) TypeOf f Is AD_frmBranchList)
-        End Using
+        Dim screen = Session.Open("ADB")
+        Assert.IsType(Of AD_frmBranchList)(screen)
+        Assert.Same(screen.MdiParent, JS_MainForm)
+        Assert.True(CType(JS_MainForm, frmMain).Controls.OfType(Of AD_ucMenu).Any())
     End Sub
 
 End Class
