@@ -29,6 +29,10 @@ Partial Class WM_rptCompareM
         Me.DockPanel1_Container = New DevExpress.XtraBars.Docking.ControlContainer()
         Me.JS_PrintBar1 = New Welvotro.Libs.JS_PrintBar()
         Me.AP_ItemListed1 = New Welvotro.AP.AP_ucPrintListed()
+        Me.AP_ProductListed1 = New Welvotro.AP.AP_ucPrintListed()
+        Me.AP_ItemGrpListed1 = New Welvotro.AP.AP_ucPrintListed()
+        Me.AP_StoreListed1 = New Welvotro.AP.AP_ucPrintListed()
+        Me.AP_Staff1 = New Welvotro.AP.AP_ucPrintListed()
         Me.AP_SOListed1 = New Welvotro.AP.AP_ucPrintListed()
         Me.AP_ObjListed1 = New Welvotro.AP.AP_ucPrintListed()
         Me.AP_Branch1 = New Welvotro.AP.AP_ucBranch()
@@ -78,6 +82,10 @@ Partial Class WM_rptCompareM
         Me.DockPanel1_Container.AutoScroll = True
         Me.DockPanel1_Container.Controls.Add(Me.JS_PrintBar1)
         Me.DockPanel1_Container.Controls.Add(Me.AP_ItemListed1)
+        Me.DockPanel1_Container.Controls.Add(Me.AP_ProductListed1)
+        Me.DockPanel1_Container.Controls.Add(Me.AP_ItemGrpListed1)
+        Me.DockPanel1_Container.Controls.Add(Me.AP_StoreListed1)
+        Me.DockPanel1_Container.Controls.Add(Me.AP_Staff1)
         Me.DockPanel1_Container.Controls.Add(Me.AP_SOListed1)
         Me.DockPanel1_Container.Controls.Add(Me.AP_ObjListed1)
         Me.DockPanel1_Container.Controls.Add(Me.AP_Branch1)
@@ -171,6 +179,70 @@ Partial Class WM_rptCompareM
         Me.AP_SOListed1.TabIndex = 4
         Me.AP_SOListed1.TextTitle = "Đơn đặt hàng"
         '
+        'AP_Staff1
+        '
+        Me.AP_Staff1.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.AP_Staff1.Appearance.Options.UseFont = True
+        Me.AP_Staff1.ButtonChecked = False
+        Me.AP_Staff1.ButtonVisible = False
+        Me.AP_Staff1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.AP_Staff1.IsAllowEdit = DevExpress.XtraEditors.Controls.TextEditStyles.Standard
+        Me.AP_Staff1.IsAllowListed = True
+        Me.AP_Staff1.Location = New System.Drawing.Point(0, 214)
+        Me.AP_Staff1.Name = "AP_Staff1"
+        Me.AP_Staff1.Padding = New System.Windows.Forms.Padding(2)
+        Me.AP_Staff1.Size = New System.Drawing.Size(363, 40)
+        Me.AP_Staff1.TabIndex = 5
+        Me.AP_Staff1.TextTitle = "Nhân viên bán hàng"
+        '
+        'AP_StoreListed1
+        '
+        Me.AP_StoreListed1.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.AP_StoreListed1.Appearance.Options.UseFont = True
+        Me.AP_StoreListed1.ButtonChecked = False
+        Me.AP_StoreListed1.ButtonVisible = False
+        Me.AP_StoreListed1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.AP_StoreListed1.IsAllowEdit = DevExpress.XtraEditors.Controls.TextEditStyles.Standard
+        Me.AP_StoreListed1.IsAllowListed = True
+        Me.AP_StoreListed1.Location = New System.Drawing.Point(0, 254)
+        Me.AP_StoreListed1.Name = "AP_StoreListed1"
+        Me.AP_StoreListed1.Padding = New System.Windows.Forms.Padding(2)
+        Me.AP_StoreListed1.Size = New System.Drawing.Size(363, 40)
+        Me.AP_StoreListed1.TabIndex = 6
+        Me.AP_StoreListed1.TextTitle = "Kho hàng"
+        '
+        'AP_ItemGrpListed1
+        '
+        Me.AP_ItemGrpListed1.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.AP_ItemGrpListed1.Appearance.Options.UseFont = True
+        Me.AP_ItemGrpListed1.ButtonChecked = False
+        Me.AP_ItemGrpListed1.ButtonVisible = False
+        Me.AP_ItemGrpListed1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.AP_ItemGrpListed1.IsAllowEdit = DevExpress.XtraEditors.Controls.TextEditStyles.Standard
+        Me.AP_ItemGrpListed1.IsAllowListed = True
+        Me.AP_ItemGrpListed1.Location = New System.Drawing.Point(0, 294)
+        Me.AP_ItemGrpListed1.Name = "AP_ItemGrpListed1"
+        Me.AP_ItemGrpListed1.Padding = New System.Windows.Forms.Padding(2)
+        Me.AP_ItemGrpListed1.Size = New System.Drawing.Size(363, 40)
+        Me.AP_ItemGrpListed1.TabIndex = 7
+        Me.AP_ItemGrpListed1.TextTitle = "Nhóm hàng"
+        '
+        'AP_ProductListed1
+        '
+        Me.AP_ProductListed1.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.AP_ProductListed1.Appearance.Options.UseFont = True
+        Me.AP_ProductListed1.ButtonChecked = False
+        Me.AP_ProductListed1.ButtonVisible = False
+        Me.AP_ProductListed1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.AP_ProductListed1.IsAllowEdit = DevExpress.XtraEditors.Controls.TextEditStyles.Standard
+        Me.AP_ProductListed1.IsAllowListed = True
+        Me.AP_ProductListed1.Location = New System.Drawing.Point(0, 334)
+        Me.AP_ProductListed1.Name = "AP_ProductListed1"
+        Me.AP_ProductListed1.Padding = New System.Windows.Forms.Padding(2)
+        Me.AP_ProductListed1.Size = New System.Drawing.Size(363, 40)
+        Me.AP_ProductListed1.TabIndex = 8
+        Me.AP_ProductListed1.TextTitle = "Sản phẩm"
+        '
         'AP_ItemListed1
         '
         Me.AP_ItemListed1.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
@@ -180,11 +252,11 @@ Partial Class WM_rptCompareM
         Me.AP_ItemListed1.Dock = System.Windows.Forms.DockStyle.Top
         Me.AP_ItemListed1.IsAllowEdit = DevExpress.XtraEditors.Controls.TextEditStyles.Standard
         Me.AP_ItemListed1.IsAllowListed = True
-        Me.AP_ItemListed1.Location = New System.Drawing.Point(0, 214)
+        Me.AP_ItemListed1.Location = New System.Drawing.Point(0, 374)
         Me.AP_ItemListed1.Name = "AP_ItemListed1"
         Me.AP_ItemListed1.Padding = New System.Windows.Forms.Padding(2)
         Me.AP_ItemListed1.Size = New System.Drawing.Size(363, 40)
-        Me.AP_ItemListed1.TabIndex = 5
+        Me.AP_ItemListed1.TabIndex = 9
         Me.AP_ItemListed1.TextTitle = "Nguyên liệu"
         '
         'JS_PrintBar1
@@ -201,7 +273,7 @@ Partial Class WM_rptCompareM
         Me.JS_PrintBar1.GridImage = CType(resources.GetObject("JS_PrintBar1.GridImage"), System.Drawing.Image)
         Me.JS_PrintBar1.GridText1 = "Xem lưới"
         Me.JS_PrintBar1.GridVisible = True
-        Me.JS_PrintBar1.Location = New System.Drawing.Point(0, 254)
+        Me.JS_PrintBar1.Location = New System.Drawing.Point(0, 414)
         Me.JS_PrintBar1.Msg = ""
         Me.JS_PrintBar1.Name = "JS_PrintBar1"
         Me.JS_PrintBar1.Padding = New System.Windows.Forms.Padding(2)
@@ -216,7 +288,7 @@ Partial Class WM_rptCompareM
         Me.JS_PrintBar1.PrintText1 = "Xem In"
         Me.JS_PrintBar1.PrintVisible = True
         Me.JS_PrintBar1.Size = New System.Drawing.Size(363, 40)
-        Me.JS_PrintBar1.TabIndex = 6
+        Me.JS_PrintBar1.TabIndex = 10
         '
         'JS_PanelControl1
         '
@@ -297,6 +369,10 @@ Partial Class WM_rptCompareM
     Friend WithEvents AP_Branch1 As Welvotro.AP.AP_ucBranch
     Friend WithEvents AP_ObjListed1 As Welvotro.AP.AP_ucPrintListed
     Friend WithEvents AP_SOListed1 As Welvotro.AP.AP_ucPrintListed
+    Friend WithEvents AP_Staff1 As Welvotro.AP.AP_ucPrintListed
+    Friend WithEvents AP_StoreListed1 As Welvotro.AP.AP_ucPrintListed
+    Friend WithEvents AP_ItemGrpListed1 As Welvotro.AP.AP_ucPrintListed
+    Friend WithEvents AP_ProductListed1 As Welvotro.AP.AP_ucPrintListed
     Friend WithEvents AP_ItemListed1 As Welvotro.AP.AP_ucPrintListed
     Friend WithEvents JS_PrintBar1 As Welvotro.Libs.JS_PrintBar
 End Class

@@ -6,12 +6,14 @@ Imports Welvotro.FR
 ''' <summary>
 ''' Report form (PM22): the average purchase price of each item within the period (amount before VAT
 ''' over quantity). Filters go into ParaFR; PM_rptPriceAvg runs once for each grid, viewer or pivot
-''' request.
+''' request. PM_rptPriceNearest is this screen over its own procedure (ProcName).
 ''' </summary>
 Public Class PM_rptPriceAvg
     Inherits JS_Form
     Private Property DataDetail As New DataTable
     Public Property ParaFR As New JS_ParaFR
+    ''' <summary>The report's procedure; the pivot reads z&lt;OutputName&gt;_PM_tmp&lt;name after PM_rpt&gt;2.</summary>
+    Protected Property ProcName As String = "PM_rptPriceAvg"
     Private Sub Grid()
         dgcGrid.Dock = DockStyle.Fill
         With New JS_BandLayout
@@ -69,7 +71,7 @@ Public Class PM_rptPriceAvg
                     .PivotFile = Me.Name
                     .Date1 = ParaFR.Date1
                     .Date2 = ParaFR.Date2
-                    .PivotStr = "SELECT * FROM [z" + JS_Common.JS_OutputName + "_PM_tmpPriceAvg2]"
+                    .PivotStr = "SELECT * FROM [z" + JS_Common.JS_OutputName + "_PM_tmp" + Mid(ProcName, 7) + "2]"
                 End With
                 FR_MenuFR.PivotShow(_Pivot)
             Case Else
@@ -81,7 +83,7 @@ Public Class PM_rptPriceAvg
         Try
             With JS_Common.JS_SVR
                 .SqlCmdType = CommandType.StoredProcedure
-                .SqlText = "PM_rptPriceAvg"
+                .SqlText = ProcName
                 .SqlParaClear()
                 .SqlParaAdd("@SessionID", ParaFR.SessionID)
                 .SqlParaAdd("@Date1", ParaFR.Date1)

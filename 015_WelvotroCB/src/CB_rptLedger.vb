@@ -1,135 +1,13 @@
 Option Compare Text
-
-Imports DevExpress.XtraGrid.Views.Grid
-
-Imports Welvotro.Libs
-Imports Welvotro.AP
-Imports Welvotro.FR
-
 ''' <summary>
 ''' Report form (CB11): the cash and bank book. For each cash account, its balance before Date1, then
-''' every voucher of the period that moves it, with the running balance. Opened from the menu, or as a
-''' drill-down (CB_Print.CB_Ledger) with ParaFR filled, which prints at once.
+''' every voucher of the period that moves it, with the running balance: CB_rptTranR's screen over
+''' the procedure CB_rptLedger. Opened from the menu, or as a drill-down (CB_Print.CB_Ledger) with
+''' ParaFR filled, which prints at once.
 ''' </summary>
-Public Class CB_rptLedger : Inherits JS_Form
-    Private Property DataDetail As New DataTable
-    Public Property ParaFR As New JS_ParaFR
-
-#Region "Grid Layout"
-    Private Sub Grid()
-        dgcGrid.Dock = DockStyle.Fill
-        With New JS_BandedLayout
-            .GridID = MenuAllow.MenuID
-            .BandedGrid = dgbGrid
-            .Layout()
-        End With
-        ' Columns are auto-populated only when the saved layout supplied none.
-        dgbGrid.OptionsBehavior.AutoPopulateColumns = (dgbGrid.Columns.Count <= 0)
-        dgbGrid.OptionsBehavior.ReadOnly = True
-    End Sub
-
-    Private Sub dgbGrid_RowCellClick(sender As Object, e As RowCellClickEventArgs) Handles dgbGrid.RowCellClick
-        ' A double click on a data row opens its voucher.
-        If e.Clicks < 2 OrElse e.RowHandle < 0 Then Exit Sub
-        Dim _Allow As New JS_MenuAllow
-        With _Allow
-            .MenuID = CStr(dgbGrid.GetRowCellValue(e.RowHandle, "TransID"))
-            .EntryID = CStr(dgbGrid.GetRowCellValue(e.RowHandle, "DocumentID"))
-        End With
-        AP_Menu.MenuMdi(_Allow)
-    End Sub
-#End Region
-
-#Region "RUN"
-    ''' <summary>
-    ''' _iReturn is 1 for print, 2 for grid and 3 for pivot.
-    ''' </summary>
-    Private Sub Print(ByVal _iReturn As Byte)
-        If Not AP_Branch1.DataSave Then Exit Sub
-        If Not AP_AcctListed1.DataSave Then Exit Sub
-
-        With ParaFR
-            .MenuID = MenuAllow.MenuID
-            .ReportID = MenuAllow.MenuID
-            .Date1 = AP_PeriodDate1.Date1
-            .Date2 = AP_PeriodDate1.Date2
-            .PeriodID = AP_PeriodDate1.PeriodID
-            .BranchID = AP_Branch1.Text
-            .AccountID = AP_AcctListed1.Text
-            .IsBranch = AP_Branch1.IsBranch
-            .iReturn = _iReturn
-            .IsReturn = (_iReturn = 2)
-            .CanPrt = MenuAllow.IsPrt
-            .iData = AP_iData1.Value
-            .OptionText = AP_Branch1.TextSelected & AP_AcctListed1.TextSelected
-        End With
-
-        DataDetail = New DataTable
-        If Not RunSP() Then Exit Sub
-
-        Select Case _iReturn
-            Case 2
-                dgcGrid.DataSource = DataDetail
-                dgbGrid.ExpandAllGroups()
-                dgbGrid.BestFitColumns()
-                tabGrid.SelectedTabPage = pageGrid
-                If dgbGrid.RowCount > 0 Then
-                    DockPanel1.Visibility = DevExpress.XtraBars.Docking.DockVisibility.AutoHide
-                Else
-                    DockPanel1.Visibility = DevExpress.XtraBars.Docking.DockVisibility.Visible
-                End If
-            Case 3
-                Dim PivotFR As New FR_clsPivot
-                With PivotFR
-                    .MenuID = MenuAllow.MenuID
-                    .PivotTitle = Me.Text
-                    .PivotFile = Name
-                    .Date1 = ParaFR.Date1
-                    .Date2 = ParaFR.Date2
-                    .PivotStr = "SELECT * FROM [z" & JS_OutputName & "_CB_tmpLedger2]"
-                End With
-                MenuFR.PivotShow(PivotFR)
-            Case Else
-                MenuFR.ReportShow(ParaFR)
-        End Select
-    End Sub
-
-    Function RunSP() As Boolean
-        RunSP = False
-        Try
-            With JS_SVR
-                .SqlCmdType = CommandType.StoredProcedure
-                .SqlText = "CB_rptLedger"
-                .SqlParaClear()
-                .SqlParaAdd("@SessionID", ParaFR.SessionID)
-                .SqlParaAdd("@Date1", ParaFR.Date1)
-                .SqlParaAdd("@Date2", ParaFR.Date2)
-                .SqlParaAdd("@AccountID", ParaFR.AccountID)
-                .SqlParaAdd("@iData", ParaFR.iData)
-                .SqlParaAdd("@IsBranch", ParaFR.IsBranch)
-                .SqlParaAdd("@IsReturn", ParaFR.IsReturn)
-                .SqlParaAdd("@OutputName", JS_OutputName)
-                DataDetail = .ReturnDataTable
-            End With
-            If Not DataDetail Is Nothing Then RunSP = True
-        Catch ex As Exception
-        End Try
-    End Function
-#End Region
-
-    Private Sub Me_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        With AP_Branch1.Listed
-            .SessionID = ParaFR.SessionID : .MenuID = MenuAllow.MenuID : .ListID = "ADB" : .FilterID = "ADB"
-        End With
-        With AP_AcctListed1.Listed
-            .SessionID = ParaFR.SessionID : .MenuID = MenuAllow.MenuID : .ListID = "CLA" : .FilterID = "CLA"
-            .Except = "(IsParent=0)"
-        End With
-        AP_PeriodDate1.DataLoad()
-        Grid()
-        AddHandler JS_PrintBar1.ClickPrint, AddressOf ClickPrint
-        AddHandler JS_PrintBar1.ClickGrid, AddressOf ClickGrid
-        AddHandler JS_PrintBar1.ClickPivot, AddressOf ClickPivot
+Public Class CB_rptLedger : Inherits CB_rptTranR
+    Public Sub New()
+        ProcName = "CB_rptLedger" : Name = "CB_rptLedger" : Text = "Sổ quỹ tiền mặt, tiền gửi" : Filter = ""
     End Sub
 
     Private Sub Me_Activated(sender As Object, e As EventArgs) Handles Me.Activated
@@ -148,15 +26,4 @@ Public Class CB_rptLedger : Inherits JS_Form
             Print(CByte(.iReturn))
         End With
     End Sub
-
-    Private Sub ClickPrint(ByVal sender As Object, ByVal e As System.EventArgs)
-        Print(1)
-    End Sub
-    Private Sub ClickGrid(ByVal sender As Object, ByVal e As System.EventArgs)
-        Print(2)
-    End Sub
-    Private Sub ClickPivot(ByVal sender As Object, ByVal e As System.EventArgs)
-        Print(3)
-    End Sub
-
 End Class

@@ -31,6 +31,8 @@ Partial Class CB_rptTranR
         Me.AP_iData1 = New Welvotro.AP.AP_iData()
         Me.AP_ObjectListed1 = New Welvotro.AP.AP_PrintListed()
         Me.AP_AcctListed1 = New Welvotro.AP.AP_PrintListed()
+        Me.AP_ProjListed1 = New Welvotro.AP.AP_PrintListed()
+        Me.optReport = New Welvotro.AP.AP_Option2()
         Me.AP_Branch1 = New Welvotro.AP.AP_Branch()
         Me.AP_PeriodDate1 = New Welvotro.AP.AP_PeriodDate()
         Me.JS_PanelControl1 = New Welvotro.Libs.JS_PanelControl()
@@ -80,7 +82,9 @@ Partial Class CB_rptTranR
         Me.DockPanel1_Container.Controls.Add(Me.AP_iData1)
         Me.DockPanel1_Container.Controls.Add(Me.AP_ObjectListed1)
         Me.DockPanel1_Container.Controls.Add(Me.AP_AcctListed1)
+        Me.DockPanel1_Container.Controls.Add(Me.AP_ProjListed1)
         Me.DockPanel1_Container.Controls.Add(Me.AP_Branch1)
+        Me.DockPanel1_Container.Controls.Add(Me.optReport)
         Me.DockPanel1_Container.Controls.Add(Me.AP_PeriodDate1)
         Me.DockPanel1_Container.Location = New System.Drawing.Point(4, 23)
         Me.DockPanel1_Container.Name = "DockPanel1_Container"
@@ -102,7 +106,7 @@ Partial Class CB_rptTranR
         Me.JS_PrintBar1.GridText1 = "Xem lưới"
         Me.JS_PrintBar1.GridText2 = "Grid"
         Me.JS_PrintBar1.GridVisible = True
-        Me.JS_PrintBar1.Location = New System.Drawing.Point(0, 304)
+        Me.JS_PrintBar1.Location = New System.Drawing.Point(0, 414)
         Me.JS_PrintBar1.Msg = ""
         Me.JS_PrintBar1.Name = "JS_PrintBar1"
         Me.JS_PrintBar1.PivotEnable = True
@@ -116,7 +120,7 @@ Partial Class CB_rptTranR
         Me.JS_PrintBar1.PrintText2 = "Print"
         Me.JS_PrintBar1.PrintVisible = True
         Me.JS_PrintBar1.Size = New System.Drawing.Size(361, 38)
-        Me.JS_PrintBar1.TabIndex = 5
+        Me.JS_PrintBar1.TabIndex = 7
         '
         'AP_PeriodDate1
         '
@@ -133,18 +137,52 @@ Partial Class CB_rptTranR
         Me.AP_PeriodDate1.Size = New System.Drawing.Size(361, 58)
         Me.AP_PeriodDate1.TabIndex = 0
         '
+        'optReport
+        '
+        Me.optReport.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.optReport.Appearance.Options.UseFont = True
+        Me.optReport.Dock = System.Windows.Forms.DockStyle.Top
+        Me.optReport.ItemsLayout = DevExpress.XtraEditors.RadioGroupItemsLayout.Column
+        Me.optReport.Location = New System.Drawing.Point(0, 58)
+        Me.optReport.Name = "optReport"
+        Me.optReport.Size = New System.Drawing.Size(361, 54)
+        Me.optReport.TabIndex = 1
+        Me.optReport.Text1Opt1 = "Theo khoản mục thu chi"
+        Me.optReport.Text1Opt2 = "Theo đối tượng"
+        Me.optReport.Text1Title = "Phân tích"
+        Me.optReport.Text2Opt1 = ""
+        Me.optReport.Text2Opt2 = ""
+        Me.optReport.Text2Title = Nothing
+        Me.optReport.Value = CType(1, Byte)
+        '
         'AP_Branch1
         '
         Me.AP_Branch1.Dock = System.Windows.Forms.DockStyle.Top
         Me.AP_Branch1.IsBranch = False
         Me.AP_Branch1.IsBranchEnable = True
-        Me.AP_Branch1.Location = New System.Drawing.Point(0, 58)
+        Me.AP_Branch1.Location = New System.Drawing.Point(0, 112)
         Me.AP_Branch1.Name = "AP_Branch1"
         Me.AP_Branch1.Size = New System.Drawing.Size(361, 80)
-        Me.AP_Branch1.TabIndex = 1
+        Me.AP_Branch1.TabIndex = 2
         Me.AP_Branch1.TextCheck = "In nhóm theo từng Đơn vị"
         Me.AP_Branch1.TextName = "Chọn đơn vị:"
         Me.AP_Branch1.TextTitle = "Đơn vị"
+        '
+        'AP_ProjListed1
+        '
+        Me.AP_ProjListed1.ButtonChecked = False
+        Me.AP_ProjListed1.ButtonVisible = False
+        Me.AP_ProjListed1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.AP_ProjListed1.IsAllowEdit = DevExpress.XtraEditors.Controls.TextEditStyles.Standard
+        Me.AP_ProjListed1.IsAllowListed = True
+        Me.AP_ProjListed1.Location = New System.Drawing.Point(0, 192)
+        Me.AP_ProjListed1.Name = "AP_ProjListed1"
+        Me.AP_ProjListed1.Size = New System.Drawing.Size(361, 56)
+        Me.AP_ProjListed1.TabIndex = 3
+        Me.AP_ProjListed1.Text1Name = "Chọn mã dự án:"
+        Me.AP_ProjListed1.Text1Title = "Dự án"
+        Me.AP_ProjListed1.Text2Name = Nothing
+        Me.AP_ProjListed1.Text2Title = Nothing
         '
         'AP_AcctListed1
         '
@@ -153,10 +191,10 @@ Partial Class CB_rptTranR
         Me.AP_AcctListed1.Dock = System.Windows.Forms.DockStyle.Top
         Me.AP_AcctListed1.IsAllowEdit = DevExpress.XtraEditors.Controls.TextEditStyles.Standard
         Me.AP_AcctListed1.IsAllowListed = True
-        Me.AP_AcctListed1.Location = New System.Drawing.Point(0, 138)
+        Me.AP_AcctListed1.Location = New System.Drawing.Point(0, 248)
         Me.AP_AcctListed1.Name = "AP_AcctListed1"
         Me.AP_AcctListed1.Size = New System.Drawing.Size(361, 56)
-        Me.AP_AcctListed1.TabIndex = 2
+        Me.AP_AcctListed1.TabIndex = 4
         Me.AP_AcctListed1.Text1Name = "Chọn Tài khoản tiền:"
         Me.AP_AcctListed1.Text1Title = "Tài khoản tiền"
         Me.AP_AcctListed1.Text2Name = Nothing
@@ -169,10 +207,10 @@ Partial Class CB_rptTranR
         Me.AP_ObjectListed1.Dock = System.Windows.Forms.DockStyle.Top
         Me.AP_ObjectListed1.IsAllowEdit = DevExpress.XtraEditors.Controls.TextEditStyles.Standard
         Me.AP_ObjectListed1.IsAllowListed = True
-        Me.AP_ObjectListed1.Location = New System.Drawing.Point(0, 194)
+        Me.AP_ObjectListed1.Location = New System.Drawing.Point(0, 304)
         Me.AP_ObjectListed1.Name = "AP_ObjectListed1"
         Me.AP_ObjectListed1.Size = New System.Drawing.Size(361, 56)
-        Me.AP_ObjectListed1.TabIndex = 3
+        Me.AP_ObjectListed1.TabIndex = 5
         Me.AP_ObjectListed1.Text1Name = "Chọn Đối tượng:"
         Me.AP_ObjectListed1.Text1Title = "Đối tượng"
         Me.AP_ObjectListed1.Text2Name = Nothing
@@ -183,10 +221,10 @@ Partial Class CB_rptTranR
         Me.AP_iData1.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.AP_iData1.Appearance.Options.UseFont = True
         Me.AP_iData1.Dock = System.Windows.Forms.DockStyle.Top
-        Me.AP_iData1.Location = New System.Drawing.Point(0, 250)
+        Me.AP_iData1.Location = New System.Drawing.Point(0, 360)
         Me.AP_iData1.Name = "AP_iData1"
         Me.AP_iData1.Size = New System.Drawing.Size(361, 54)
-        Me.AP_iData1.TabIndex = 4
+        Me.AP_iData1.TabIndex = 6
         Me.AP_iData1.TextOpt1 = "Quản trị"
         Me.AP_iData1.TextOpt2 = "Tài chính"
         Me.AP_iData1.TextTitle = "Lớp dữ liệu"
@@ -274,6 +312,8 @@ Partial Class CB_rptTranR
     Friend WithEvents AP_PeriodDate1 As Welvotro.AP.AP_PeriodDate
     Friend WithEvents AP_Branch1 As Welvotro.AP.AP_Branch
     Friend WithEvents AP_AcctListed1 As Welvotro.AP.AP_PrintListed
+    Friend WithEvents AP_ProjListed1 As Welvotro.AP.AP_PrintListed
+    Friend WithEvents optReport As Welvotro.AP.AP_Option2
     Friend WithEvents AP_ObjectListed1 As Welvotro.AP.AP_PrintListed
     Friend WithEvents AP_iData1 As Welvotro.AP.AP_iData
 End Class
