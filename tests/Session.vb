@@ -29,7 +29,7 @@ Public Class Session
 
     ''' <summary>Opens a menu code in a new main window, as its menu does, and returns the screen.</summary>
     Public Shared Function Open(code As String) As Form
-        For Each old In Application.OpenForms.Cast(Of Form).ToArray()
+        For Each old In Application.OpenForms.OfType(Of frmMain).ToArray()
             old.Dispose()
         Next
         Dim main As New frmMain

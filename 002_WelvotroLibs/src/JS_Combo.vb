@@ -262,14 +262,20 @@ Public Class JS_Combo
             ' source at once.
             If Properties.ValueMember.Equals(Properties.DisplayMember) Then
                 EditValue = value
-                If DataBindings.Count = 1 Then
-                    DataBindings(0).WriteValue()
+                If DataBindings.Count = 1 AndAlso Not IsWriting Then
+                    IsWriting = True
+                    Try
+                        DataBindings(0).WriteValue()
+                    Finally
+                        IsWriting = False
+                    End Try
                 End If
             Else
                 MyBase.Text = value
             End If
         End Set
     End Property
+    Private IsWriting As Boolean
     Public Delegate Sub OnAftRefresh()
     Public Delegate Sub OnDataAdd()
     Public Delegate Sub OnDataFind()

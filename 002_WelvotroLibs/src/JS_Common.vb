@@ -22,7 +22,7 @@ Public Module JS_Common
     ''' <summary>
     ''' Hyphens become underscores, so "PC-01" gives "PC_01".
     ''' </summary>
-    Public JS_OutputName As String = Replace(Environ("ComputerName"), "-", "_", , , CompareMethod.Text)
+    Public JS_OutputName As String = Replace(Environment.MachineName, "-", "_", , , CompareMethod.Text)
     Public JS_ErrorPro As New ErrorProvider
     Public JS_Msg As New JS_MsgResult
     Public JS_MainForm As DevExpress.XtraEditors.XtraForm

@@ -167,9 +167,10 @@ Public Enum enStatus As Byte
     Add = 2
     Edit = 3
 End Enum
-''' <summary>PM_ucSetup's StatusChanged codes: the grid is editable from Inserted (2) up, as the other setups' ">= 2".</summary>
+''' <summary>PM_ucSetup's StatusChanged codes: the grid is editable from Inserted (2) up, as the other setups' ">= 2"; Init is the
+''' editable status its layout runs in (the others' StatusChanged(3): JS_GridLayout gives editable views their editors).</summary>
 Public Enum EnmStatus As Byte
-    Init = 0
+    Init = 3
     Insert = 1
     Inserted = 2
 End Enum

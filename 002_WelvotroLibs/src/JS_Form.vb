@@ -111,8 +111,9 @@ Public Class JS_Form
     End Sub
     Protected Overrides Sub OnFormClosing(ByVal e As System.Windows.Forms.FormClosingEventArgs)
         MyBase.OnFormClosing(e)
-        ' Only user closing is blocked; closes from code or Windows shutdown still go through.
-        If e.CloseReason = CloseReason.UserClosing And Not CanClose Then
+        ' Only user closing is blocked; closes from code or Windows shutdown still go through. Under Mono a modal form that
+        ' code closes through DialogResult (OK, Yes, No...) reports UserClosing too.
+        If e.CloseReason = CloseReason.UserClosing And Not CanClose AndAlso Not (Modal AndAlso DialogResult <> DialogResult.None AndAlso DialogResult <> DialogResult.Cancel) Then
             e.Cancel = True
         End If
     End Sub

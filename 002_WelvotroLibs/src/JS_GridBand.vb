@@ -204,7 +204,13 @@ Public Class JS_GridViewSelect
     Private ReadOnly Column As DevExpress.XtraGrid.Columns.GridColumn
     Public Sub New(_View As GridView)
         View = _View
-        Column = View.Columns.AddField("ColumnSelection")
+        Dim Banded As BandedGridView = TryCast(View, BandedGridView)
+        If Banded IsNot Nothing AndAlso Banded.Bands.Count > 0 Then
+            Column = New BandedGridColumn With {.FieldName = "ColumnSelection", .Name = "colColumnSelection"}
+            Banded.Bands(0).Columns.Insert(0, CType(Column, BandedGridColumn))
+        Else
+            Column = View.Columns.AddField("ColumnSelection")
+        End If
         With Column
             .Caption = " "
             .UnboundType = DevExpress.Data.UnboundColumnType.Boolean

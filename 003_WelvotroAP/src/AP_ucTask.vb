@@ -5,7 +5,7 @@ Imports Welvotro.Libs
 
 Public Class AP_ucTask
     <Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)>
-    Public Property FlowPanel As DevExpress.Utils.FlyoutPanel
+    Public Property FlowPanel As New DevExpress.Utils.FlyoutPanel
     <Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)>
     Public Property Task As New AP_clsTasks
     Private Property IsLoaded As Boolean = False

@@ -95,7 +95,7 @@ Public Class SF_Accounts
         If Api.accessToken.Equals("Error") Then Exit Function
 
         setJson = AccountSet()
-        Dim client = New RestClient("https://crm-sandbox.example/services/apexrest/webhook/")
+        Dim client = New RestClient(SF_Token.Url)
         Dim request = New RestRequest("accounts")
         With request
             .Method() = Method.POST

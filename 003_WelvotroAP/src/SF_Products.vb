@@ -180,7 +180,7 @@ Public Class SF_Products
 
         setJson = ProductSet()
 
-        Dim clientsearch As New RestClient("https://crm-sandbox.example/services/apexrest/webhook/")
+        Dim clientsearch As New RestClient(SF_Token.Url)
         Dim request2search As New RestRequest($"products")
         With request2search
             .Method = Method.POST
@@ -251,7 +251,7 @@ FINISH:
         ' setJson instead of the result.
         If IsGetJsonOnly Then Return False
 
-        Dim client As New RestClient("https://crm-sandbox.example/services/apexrest/webhook/")
+        Dim client As New RestClient(SF_Token.Url)
         Dim request As New RestRequest("upsertproducts")
         Dim response As RestResponse
         With request

@@ -59,7 +59,7 @@ Public Class SF_SalesOrder
       setJson = SalesOrderSet()
 
       Dim getRes As RestResponse
-      Dim client = New RestClient("https://crm-sandbox.example/services/apexrest/webhook/")
+      Dim client = New RestClient(SF_Token.Url)
       Dim req = New RestRequest("orders")
       With req
          .Method = Method.Post
@@ -121,6 +121,7 @@ Public Class SF_SalesOrder
                Next
 
             End If
+            kq = True
          Catch ex As Exception
             ' This catches failures while reading the response. Per-row save errors are caught
             ' inside the loops.

@@ -109,7 +109,7 @@ Public Class SF_Selling
         If IsGetJsonOnly Then Return False
 
         '------------------------------------------------------ Chuẩn bị request
-        Dim client = New RestClient("https://crm-sandbox.example/services/apexrest/webhook/upsertdeliverynote/")
+        Dim client = New RestClient(SF_Token.Url & "upsertdeliverynote/")
         ' Only TransID "ST" posts to stockreturn. The default "SI" and any other value post to
         ' stockout.
         Dim request = New RestRequest($"{IIf(TransID.Equals("ST"), "stockreturn", "stockout")}")

@@ -4,12 +4,16 @@ Imports RestSharp
 
 Public Class SF_Token
     Public Property accessToken As String = ""
+    ''' <summary>The web API's address: the setting SF_Url of Welvotro.AP.dll.config.</summary>
+    Public Shared Function Url() As String
+        Return Configuration.ConfigurationManager.OpenExeConfiguration(GetType(SF_Token).Assembly.Location).AppSettings.Settings("SF_Url")?.Value
+    End Function
     ''' <summary>
     ''' Posts an empty JSON body. On 200 the token is read from the response. Any other status shows
     ''' the response body and sets accessToken to "Error".
     ''' </summary>
     Public Sub AccessTokenGet()
-        Dim client = New RestClient("https://crm-sandbox.example/services/apexrest/webhook/")
+        Dim client = New RestClient(SF_Token.Url)
         Dim request = New RestRequest("accesstoken")
         With request
             .Method = Method.POST

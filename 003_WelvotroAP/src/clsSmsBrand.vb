@@ -97,7 +97,7 @@ Public Class AP_clsSmsBrand
         If ApiUrl.Equals("") Then Return False
         If Token.Equals("") Then Return False
 
-        Dim client As New RestSharp.RestClient("https://api-sms.mitek.vn/")
+        Dim client As New RestSharp.RestClient(ApiUrl)
         Dim request As New RestSharp.RestRequest("v1/zalo/send")
         With request
             .Method = RestSharp.Method.POST

@@ -10,6 +10,16 @@ CREATE TABLE MRP_tblCnn (
     Remark      VARCHAR(250) NOT NULL DEFAULT ''
 );
 
+-- The lines each customer's users are given (AD_frmUserLine saves them here as well as in its own database).
+CREATE TABLE MRP_tblUser (
+    CustomerID VARCHAR(50) NOT NULL,
+    UserID     VARCHAR(20) NOT NULL,
+    LineID1    VARCHAR(3)  NOT NULL DEFAULT '',
+    LineID2    VARCHAR(3)  NOT NULL DEFAULT '',
+    LineID3    VARCHAR(3)  NOT NULL DEFAULT '',
+    PRIMARY KEY (CustomerID, UserID)
+);
+
 DELIMITER //
 
 CREATE PROCEDURE MRPCnn_Load(IN GroupCode VARCHAR(50))
@@ -70,6 +80,14 @@ END //
 CREATE PROCEDURE AD_spExecIndex()
 BEGIN
     CALL AD_spExecTables('OPTIMIZE');
+END //
+
+CREATE PROCEDURE MRP_User_Save(IN CustomerID VARCHAR(50), IN UserID VARCHAR(20), IN LineID1 VARCHAR(3), IN LineID2 VARCHAR(3),
+    IN LineID3 VARCHAR(3))
+BEGIN
+    INSERT INTO MRP_tblUser (CustomerID, UserID, LineID1, LineID2, LineID3)
+    VALUES (IFNULL(CustomerID, ''), UserID, IFNULL(LineID1, ''), IFNULL(LineID2, ''), IFNULL(LineID3, ''))
+    ON DUPLICATE KEY UPDATE LineID1 = VALUES(LineID1), LineID2 = VALUES(LineID2), LineID3 = VALUES(LineID3);
 END //
 
 DELIMITER ;

@@ -6,6 +6,7 @@ CREATE TABLE AD_tblTransList (
     TransName2 VARCHAR(200) NOT NULL DEFAULT '',
     ModuleID   VARCHAR(10)  NOT NULL DEFAULT '',
     IsTrans    BOOLEAN      NOT NULL DEFAULT 1,
+    IsInventory BOOLEAN     NOT NULL DEFAULT 0,
     iRow       INT          NOT NULL DEFAULT 0
 );
 

@@ -76,6 +76,8 @@ END //
 
 CREATE PROCEDURE AD_spUserList_Del(IN UserID VARCHAR(20))
 BEGIN
+    DELETE a FROM AD_tblMenuAllow a WHERE a.UserID = UserID;
+    DELETE d FROM AD_tblDateLocked d WHERE d.UserID = UserID;
     DELETE u FROM AD_tblUserList u WHERE u.UserID = UserID;
 END //
 

@@ -19,10 +19,11 @@ CREATE TABLE AP_tblAutoSetup (
 
 DELIMITER //
 
--- The creator's notes; IsHide 1 keeps the hidden ones too.
+-- The creator's notes; IsHide 1 keeps the hidden ones too. iColor (AD_ucNoted's colour): 5 past Date2, 4 from Date1 on.
 CREATE PROCEDURE AP_spNoted_Load(IN CreatorID VARCHAR(20), IN IsHide BOOLEAN)
 BEGIN
-    SELECT n.iRowID, n.Remark1, n.Remark2, n.GroupText, n.Date1, n.Date2, n.IsHided, n.CreatorID, n.CreatedDate
+    SELECT n.iRowID, n.Remark1, n.Remark2, n.GroupText, n.Date1, n.Date2, n.IsHided, n.CreatorID, n.CreatedDate,
+           IF(n.Date2 < CURDATE(), 5, IF(n.Date1 <= CURDATE(), 4, 0)) AS iColor
       FROM AP_tblNoted n
      WHERE n.CreatorID = CreatorID AND (IFNULL(IsHide, 0) = 1 OR n.IsHided = 0)
      ORDER BY n.GroupText, n.Date1, n.iRowID;

@@ -14,7 +14,7 @@ BEGIN
     DEALLOCATE PREPARE YY_stmt;
 END //
 
--- The actions of the users picked under SessionID (none picked: every user) from Date1 to Date2, into z<OutputName>_YY_tmpAction
+-- The actions of user UserID ('%': every user; '<Listed>': those picked under SessionID) from Date1 to Date2, into z<OutputName>_YY_tmpAction
 -- (pivot, printed report) and back to the grid.
 CREATE PROCEDURE YY_rptAction(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN UserID VARCHAR(20), IN IsReturn BOOLEAN,
     IN OutputName VARCHAR(50))
@@ -27,11 +27,11 @@ BEGIN
                          'DATE(a.CreatedDate) AS RunDate, a.CreatedDate, 1 AS iCount ',
                          'FROM YY_tblAction a LEFT JOIN AD_tblUserList u ON u.UserID = a.LoginID LEFT JOIN AD_tblMenuList l ON l.MenuID = a.MenuID ',
                          'WHERE DATE(a.CreatedDate) BETWEEN ? AND ? ',
-                         'AND (NOT EXISTS (SELECT 1 FROM CZ_tblSelectedList s WHERE s.SessionID = ?) ',
-                         'OR a.LoginID IN (SELECT s.MRowID FROM CZ_tblSelectedList s WHERE s.SessionID = ?)) ',
+                         'AND IF(? = ''<Listed>'', a.LoginID IN (SELECT p.PrintID FROM CZ_tblPrintListed p WHERE p.SessionID = ? AND p.ListID = ''ADU''), ',
+                         'a.LoginID LIKE ?) ',
                          'ORDER BY a.LoginID, a.CreatedDate, a.iRowID');
-    SET @YY_d1 = Date1, @YY_d2 = Date2, @YY_s = IFNULL(SessionID, '');
-    PREPARE YY_stmt FROM @YY_sql; EXECUTE YY_stmt USING @YY_d1, @YY_d2, @YY_s, @YY_s; DEALLOCATE PREPARE YY_stmt;
+    SET @YY_d1 = Date1, @YY_d2 = Date2, @YY_s = IFNULL(SessionID, ''), @YY_u = IF(IFNULL(UserID, '') = '', '%', UserID);
+    PREPARE YY_stmt FROM @YY_sql; EXECUTE YY_stmt USING @YY_d1, @YY_d2, @YY_u, @YY_s, @YY_u; DEALLOCATE PREPARE YY_stmt;
     SET @YY_sql = CONCAT('SELECT * FROM ', @YY_tmp);
     PREPARE YY_stmt FROM @YY_sql; EXECUTE YY_stmt; DEALLOCATE PREPARE YY_stmt;
 END //

@@ -19,11 +19,11 @@ Partial Public Class HR_ucSetup
 #End Region
 
 #Region "Property Private"
-    Private Property SetupHR As HR_clsSetup
-    Private Property SetupHI As HI_clsSetup
-    Private Property SetupHS As HS_clsSetup
-    Private Property SetupHT As HT_clsSetup
-    Private Property SetupHK As HK_clsSetup
+    Private Property SetupHR As New HR_clsSetup
+    Private Property SetupHI As New HI_clsSetup
+    Private Property SetupHS As New HS_clsSetup
+    Private Property SetupHT As New HT_clsSetup
+    Private Property SetupHK As New HK_clsSetup
 #End Region
 
 #Region "System.Load"

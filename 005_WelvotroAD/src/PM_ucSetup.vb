@@ -19,7 +19,7 @@ Public Class PM_ucSetup
     End Sub
 
     Private Sub PM_GridView()
-        ' The grid stays read-only while the saved layout is applied.
+        ' The saved layout is applied with the grid editable, so its columns get their editors.
         StatusChanged(EnmStatus.Init)
         dgcSetup.Dock = DockStyle.Fill
         Dim JSM_GridLayout = New JS_GridLayout With {.GridID = "ADSPM", .GridView = dgvSetup}

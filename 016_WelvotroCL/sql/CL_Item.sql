@@ -495,7 +495,7 @@ END //
 
 CREATE PROCEDURE CL_spItemIEMode_Find(IN `Where` TEXT)
 BEGIN
-    SET @CL_sql = CONCAT('SELECT q.* FROM (SELECT t.* FROM CL_tblItemIEMode t) q ', CL_fnWhere(`Where`), ' ORDER BY q.IEModeID');
+    SET @CL_sql = CONCAT('SELECT I.* FROM (SELECT t.* FROM CL_tblItemIEMode t) I ', CL_fnWhere(`Where`), ' ORDER BY I.IEModeID');
     PREPARE CL_stmt FROM @CL_sql;
     EXECUTE CL_stmt;
     DEALLOCATE PREPARE CL_stmt;

@@ -74,7 +74,8 @@ END //
 CREATE PROCEDURE CL_spItemMapping_Find(IN `Where` TEXT)
 BEGIN
     SET @CL_sql = CONCAT('SELECT q.* FROM (SELECT t.ItemID, t.ItemName1, t.ItemGrpID, t.UMID1, t.UMID2, t.iItem, t.IsLocked, t.ItemPlanID, ',
-                         'IFNULL(p.UMID, '''') AS UMID, t.SeriesID, IFNULL(s.ItemGrpID, '''') AS ItemGrpIDS FROM CL_tblItemList t ',
+                         'IFNULL(p.ItemPlanName1, '''') AS ItemPlanName1, IFNULL(p.UMID, '''') AS UMID, t.SeriesID, IFNULL(s.SeriesName1, '''') AS SeriesName1, ',
+                         'IFNULL(s.ItemGrpID, '''') AS ItemGrpIDS FROM CL_tblItemList t ',
                          'LEFT JOIN CL_tblItemPlan p ON p.ItemPlanID = t.ItemPlanID LEFT JOIN CL_tblItemSeries s ON s.SeriesID = t.SeriesID) q ',
                          CL_fnWhere(`Where`), ' ORDER BY q.ItemID');
     PREPARE CL_stmt FROM @CL_sql;

@@ -150,6 +150,18 @@ Public Class CL_cmbVatList
     Property Where As String
     Private Property MenuID As String
     Private Property IsCreated As Boolean = False
+    ''' <summary>Fills the shared JS_dtVat that callers filter right after New.</summary>
+    Public Sub New()
+        If JS_dtVat Is Nothing Then
+            With JS_SVR
+                .SqlParaClear()
+                .SqlCmdType = CommandType.StoredProcedure
+                .SqlText = "CL_spVatList_Find"
+                .SqlParaAdd("@Where", " WHERE (IsLocked=0)")
+                JS_dtVat = .ReturnDataTable
+            End With
+        End If
+    End Sub
     Overridable Sub DataLoad()
         Dim tblData As New DataTable
         With JS_SVR
@@ -369,6 +381,20 @@ Public Class CL_cmbStoreList
     ''' </summary>
     Private Property MenuID As String = "CLS"
     Private Property IsCreated As Boolean = False
+    ''' <summary>Fills the shared JS_dtStore (every store, rights not applied) that callers filter right after New.</summary>
+    Public Sub New()
+        If JS_dtStore Is Nothing Then
+            With JS_SVR
+                .SqlParaClear()
+                .SqlCmdType = CommandType.StoredProcedure
+                .SqlText = "CL_spStoreList_Get"
+                .SqlParaAdd("@UserID", JS_LoginID)
+                .SqlParaAdd("@IsAllow", False)
+                .SqlParaAdd("@Where", "")
+                JS_dtStore = .ReturnDataTable
+            End With
+        End If
+    End Sub
     Overridable Sub DataGet()
         Dim tblData As New DataTable
         With JS_SVR

@@ -89,6 +89,7 @@ Public Class CL_clsJobList
             .Item("JobName1") = ""
             .Item("JobName2") = ""
 
+            .Item("IsProduct") = 0
             .Item("IsLocked") = 0
         End With
         ListData.Rows.Add(CR)

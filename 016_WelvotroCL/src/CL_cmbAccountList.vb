@@ -24,6 +24,19 @@ Public Class CL_cmbAccountList
     Private Property IsCreated As Boolean = False
 #End Region
 
+    ''' <summary>Fills the shared JS_dtAcct that callers read right after New.</summary>
+    Public Sub New()
+        If JS_dtAcct Is Nothing Then
+            With JS_SVR
+                .SqlParaClear()
+                .SqlCmdType = CommandType.StoredProcedure
+                .SqlText = "CL_spAccountList_Find"
+                .SqlParaAdd("@Where", " WHERE ((IsLocked=0) AND (IsParent=0))")
+                JS_dtAcct = .ReturnDataTable
+            End With
+        End If
+    End Sub
+
     Public Overridable Sub DataLoad()
         Dim dt As New DataTable
 

@@ -16,7 +16,17 @@ Public Class CL_cmbForgList
 #End Region
 
 #Region "----------------- Contructor -----------------"
+	''' <summary>Fills the shared JS_dtOrgl that callers read right after New.</summary>
 	Public Sub New()
+		If JS_dtOrgl Is Nothing Then
+			With JS_SVR
+				.SqlParaClear()
+				.SqlCmdType = CommandType.StoredProcedure
+				.SqlText = "CL_spForgList_Find"
+				.SqlParaAdd("@Where", " WHERE (IsLocked=0)")
+				JS_dtOrgl = .ReturnDataTable
+			End With
+		End If
 	End Sub
 #End Region
 

@@ -25,6 +25,19 @@ Public Class CL_cmbItemUM
 
 #End Region
 
+    ''' <summary>Fills the shared JS_dtUnit that callers read right after New.</summary>
+    Public Sub New()
+        If JS_dtUnit Is Nothing Then
+            With JS_SVR
+                .SqlParaClear()
+                .SqlCmdType = CommandType.StoredProcedure
+                .SqlText = "CL_spItemUM_Find"
+                .SqlParaAdd("@Where", " WHERE (IsLocked=0)")
+                JS_dtUnit = .ReturnDataTable
+            End With
+        End If
+    End Sub
+
     ''' <summary>
     ''' Binds fresh rows to ComboX when it is set, otherwise to Combo; every call runs the search
     ''' again.

@@ -116,7 +116,7 @@ Public Class FR_frmWordPrint : Inherits Libs.JS_Form
             _Text = Libs.JS_Funs.JS_MoneyByWord(_Value, "VN", "VND")
             _Value = _Text
         ElseIf IsDate(_Value) Then 'get 2 letter in date
-            _Text = String.Format("{0:dd/MM/yyyy}", _Value)
+            _Text = String.Format("{0:dd/MM/yyyy}", CDate(_Value))
             Dim _Dx, _Mx, _Yx As String
             ' A date field [DocDate] also fills [DocDateD], [DocDateM] and [DocDateY]; the whole
             ' [DocDate] still gets the dd/MM/yyyy text below.

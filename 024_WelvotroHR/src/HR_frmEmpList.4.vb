@@ -4,7 +4,7 @@ Partial Public Class HR_frmEmpList
 
 #Region "Khai báo biến cấp Form"
 
-    Private WithEvents _List As HR_clsEmpList
+    Private WithEvents _List As New HR_clsEmpList
 
 #End Region
 

@@ -116,9 +116,19 @@ Namespace DevExpress.XtraBars.Docking2010.Views.Widget
 
     Partial Public Class ColumnDefinition
         Inherits Component
+        Implements ISupportInitialize
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
     End Class
     Partial Public Class RowDefinition
         Inherits Component
+        Implements ISupportInitialize
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
     End Class
     Partial Public Class StackGroupContainer
         Public Property Orientation As Orientation

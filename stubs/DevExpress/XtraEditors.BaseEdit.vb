@@ -259,7 +259,7 @@ Namespace DevExpress.XtraEditors
         End Sub
         Protected Overridable Sub OnEditValueChanged()
             IsModified = True
-            MyBase.OnTextChanged(EventArgs.Empty)
+            OnTextChanged(EventArgs.Empty)
             Properties.RaiseEditValueChanged(Me, EventArgs.Empty)
             RaiseEvent EditValueChanged(Me, EventArgs.Empty)
         End Sub
@@ -277,6 +277,17 @@ Namespace DevExpress.XtraEditors
         End Function
         Public Function GetDisplayText(value As Object) As String
             Return Properties.GetDisplayText(value)
+        End Function
+        Private _shownText As String = ""
+        ''' TextChanged is raised once each time the shown text changes.
+        Protected Overrides Sub OnTextChanged(e As EventArgs)
+            Dim s = If(ShownText(), "")
+            If s = _shownText Then Return
+            _shownText = s
+            MyBase.OnTextChanged(e)
+        End Sub
+        Protected Overridable Function ShownText() As String
+            Return MyBase.Text
         End Function
         ''' Shows the value in the hosted control.
         Public Overridable Sub UpdateDisplay()
@@ -406,6 +417,9 @@ Namespace DevExpress.XtraEditors
             SetBoxText(s)
             MyBase.OnTextChanged(EventArgs.Empty)
         End Sub
+        Protected Overrides Function ShownText() As String
+            Return If(MaskBox Is Nothing, "", MaskBox.Text)
+        End Function
         Protected Sub SetBoxText(s As String)
             If MaskBox.Text = s Then Return
             Updating += 1
@@ -428,13 +442,13 @@ Namespace DevExpress.XtraEditors
             If Updating > 0 Then Return
             _typing = True
             OnUserTextChanged(MaskBox.Text)
+            OnTextChanged(EventArgs.Empty)
             RaiseModified()
         End Sub
         ''' The user typed: plain and numeric editors take the text as the value at once.
         Protected Overridable Sub OnUserTextChanged(text As String)
             Dim v = ParseText(text)
             If v IsNot NoValue Then SetEditValueCore(v, False)
-            MyBase.OnTextChanged(EventArgs.Empty)
         End Sub
         Protected Shared ReadOnly NoValue As New Object
         ''' Text to value: ParseEditValue handlers first, then the mask type decides.

@@ -146,7 +146,8 @@ Namespace DevExpress.XtraEditors
             Dim items = Properties.Items.ToList()
             If items.SequenceEqual(_built) Then
                 For Each rb As RadioButton In _panel.Controls
-                    rb.AutoCheck = Not Properties.ReadOnly
+                    Dim it = CType(rb.Tag, RadioGroupItem)
+                    rb.AutoCheck = Not Properties.ReadOnly : rb.Text = it.Description : rb.Enabled = it.Enabled : rb.Visible = it.Visible
                 Next
                 Return
             End If

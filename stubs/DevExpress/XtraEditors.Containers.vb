@@ -440,6 +440,42 @@ Namespace DevExpress.XtraEditors
         Public Property ActAsDropDown As Boolean
         Public Property ShowArrowButton As Boolean = True
         Public Event ArrowButtonClick As EventHandler
+        Private _arrowDown As Boolean
+        ''' The arrow part at the right edge: a click there raises ArrowButtonClick instead of Click.
+        Private ReadOnly Property ArrowBounds As Rectangle
+            Get
+                If Not ShowArrowButton OrElse DropDownArrowStyle = DropDownArrowStyle.Hide Then Return Rectangle.Empty
+                Return New Rectangle(Width - 16, 0, 16, Height)
+            End Get
+        End Property
+        Protected Overrides Sub OnCreateControl()
+            MyBase.OnCreateControl()
+            If Not ArrowBounds.IsEmpty Then Padding = New Padding(Padding.Left, Padding.Top, Padding.Right + 14, Padding.Bottom)
+        End Sub
+        Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
+            _arrowDown = e.Button = MouseButtons.Left AndAlso ArrowBounds.Contains(e.Location)
+            MyBase.OnMouseDown(e)
+        End Sub
+        Protected Overrides Sub OnClick(e As EventArgs)
+            If _arrowDown Then
+                _arrowDown = False
+                If DropDownControl IsNot Nothing Then ShowDropDown()
+                RaiseEvent ArrowButtonClick(Me, EventArgs.Empty)
+                Return
+            End If
+            MyBase.OnClick(e)
+        End Sub
+        Protected Overrides Sub OnPaint(pe As PaintEventArgs)
+            MyBase.OnPaint(pe)
+            Dim r = ArrowBounds
+            If r.IsEmpty Then Return
+            Dim c = If(Enabled, ForeColor, SystemColors.GrayText)
+            Using p As New Pen(SystemColors.ControlDark), b As New SolidBrush(c)
+                pe.Graphics.DrawLine(p, r.X, 4, r.X, Height - 5)
+                Dim x = r.X + r.Width \ 2, y = Height \ 2
+                pe.Graphics.FillPolygon(b, {New Point(x - 4, y - 2), New Point(x + 4, y - 2), New Point(x, y + 2)})
+            End Using
+        End Sub
         Public Sub ShowDropDown()
             Dim m = TryCast(DropDownControl, ContextMenuStrip)
             If m IsNot Nothing Then m.Show(Me, New Point(0, Height)) Else CallByName(DropDownControl, "ShowPopup", CallType.Method, Control.MousePosition)

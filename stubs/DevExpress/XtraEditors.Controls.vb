@@ -398,9 +398,33 @@ Namespace DevExpress.XtraEditors.Controls
 
     Partial Public Class RadioGroupItem
         Public Property Value As Object
-        Public Property Description As String = ""
-        Public Property Enabled As Boolean = True
-        Public Property Visible As Boolean = True
+        Private _description As String = "", _enabled As Boolean = True, _visible As Boolean = True
+        ''' Raised when the caption, Enabled or Visible changes, so the radio group shows it.
+        Friend Event Changed As EventHandler
+        Public Property Description As String
+            Get
+                Return _description
+            End Get
+            Set(value As String)
+                _description = value : RaiseEvent Changed(Me, EventArgs.Empty)
+            End Set
+        End Property
+        Public Property Enabled As Boolean
+            Get
+                Return _enabled
+            End Get
+            Set(value As Boolean)
+                _enabled = value : RaiseEvent Changed(Me, EventArgs.Empty)
+            End Set
+        End Property
+        Public Property Visible As Boolean
+            Get
+                Return _visible
+            End Get
+            Set(value As Boolean)
+                _visible = value : RaiseEvent Changed(Me, EventArgs.Empty)
+            End Set
+        End Property
         Public Property Tag As Object
         Public Sub New()
         End Sub
@@ -436,9 +460,14 @@ Namespace DevExpress.XtraEditors.Controls
         End Function
         Protected Overrides Sub InsertItem(index As Integer, item As RadioGroupItem)
             MyBase.InsertItem(index, item) : RaiseEvent CollectionChanged(Me, EventArgs.Empty)
+            AddHandler item.Changed, AddressOf Item_Changed
         End Sub
         Protected Overrides Sub RemoveItem(index As Integer)
+            RemoveHandler Me(index).Changed, AddressOf Item_Changed
             MyBase.RemoveItem(index) : RaiseEvent CollectionChanged(Me, EventArgs.Empty)
+        End Sub
+        Private Sub Item_Changed(sender As Object, e As EventArgs)
+            RaiseEvent CollectionChanged(Me, EventArgs.Empty)
         End Sub
         Protected Overrides Sub ClearItems()
             MyBase.ClearItems() : RaiseEvent CollectionChanged(Me, EventArgs.Empty)

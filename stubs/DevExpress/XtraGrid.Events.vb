@@ -319,9 +319,11 @@ Namespace DevExpress.XtraGrid.Drawing
         Public Property Caption As String = ""
     End Class
 
-    ' Headers are drawn by the DataGridView: drawing one here has nothing to do.
+    ' Draws the header as the DataGridView would.
     Partial Public Class HeaderObjectPainter
+        Friend DrawAction As Action
         Public Sub DrawObject(info As Object)
+            If DrawAction IsNot Nothing Then DrawAction()
         End Sub
     End Class
 

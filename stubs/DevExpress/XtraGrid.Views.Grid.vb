@@ -197,9 +197,15 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Public Sub ExpandAllGroups()
         End Sub
 
+        ' The detail area shows the focused row's children only.
         Public Function GetDetailView(rowHandle As Integer, relationIndex As Integer) As BaseView
-            Return Nothing
+            If GridControl Is Nothing OrElse rowHandle <> FocusedRowHandle Then Return Nothing
+            Return GridControl.m_detailView
         End Function
+
+        Friend Sub RaiseMasterRowExpanded(rowHandle As Integer, relationIndex As Integer)
+            RaiseEvent MasterRowExpanded(Me, New CustomMasterRowEventArgs(rowHandle, relationIndex))
+        End Sub
 
         Public Sub InvalidateColumnHeader(column As GridColumn)
             If IsShown Then Dgv.Invalidate()
@@ -282,6 +288,18 @@ Namespace DevExpress.XtraGrid.Views.Grid
             RaiseEvent RowCellStyle(Me, cs)
         End Sub
 
+        Friend Overrides Function PaintHeader(e As DataGridViewCellPaintingEventArgs, column As GridColumn) As Boolean
+            If CustomDrawColumnHeaderEvent Is Nothing Then Return False
+            Dim hd As New ColumnHeaderCustomDrawEventArgs(column, New AppearanceObject()) With {
+                .Graphics = e.Graphics, .Bounds = e.CellBounds, .Cache = New DevExpress.Utils.Drawing.GraphicsCache(e.Graphics)}
+            hd.Info.Bounds = e.CellBounds
+            hd.Info.Caption = column.GetCaption()
+            hd.Painter.DrawAction = Sub() e.Paint(e.ClipBounds, DataGridViewPaintParts.All)
+            hd.DefaultDrawAction = hd.Painter.DrawAction
+            RaiseEvent CustomDrawColumnHeader(Me, hd)
+            Return hd.Handled
+        End Function
+
         ' CustomDrawCell while the grid paints a cell: handlers change the appearance or text, draw, or call DefaultDraw.
         Friend Overrides Function PaintCell(e As DataGridViewCellPaintingEventArgs, rowHandle As Integer, column As GridColumn) As Boolean
             If CustomDrawCellEvent Is Nothing Then Return False
@@ -300,7 +318,12 @@ Namespace DevExpress.XtraGrid.Views.Grid
                                       If Not app.GetBackColor().IsEmpty Then e.CellStyle.BackColor = app.GetBackColor()
                                       If Not app.GetForeColor().IsEmpty Then e.CellStyle.ForeColor = app.GetForeColor()
                                       If app.IsFontSet Then e.CellStyle.Font = app.Font
-                                      If cd.DisplayText = text OrElse TypeOf e.FormattedValue IsNot String Then
+                                      If TypeOf Dgv.Columns(e.ColumnIndex) Is DataGridViewCheckBoxColumn Then
+                                          ' Mono hands the raw field value (e.g. 1) to the check box painter: draw the tick from the column's checked value.
+                                          e.Paint(e.ClipBounds, DataGridViewPaintParts.All And Not DataGridViewPaintParts.ContentForeground)
+                                          Dim r As New Rectangle(e.CellBounds.X + (e.CellBounds.Width - 13) \ 2, e.CellBounds.Y + (e.CellBounds.Height - 13) \ 2, 13, 13)
+                                          ControlPaint.DrawCheckBox(e.Graphics, r, If(IsChecked(column, e.Value), ButtonState.Checked, ButtonState.Normal) Or ButtonState.Flat)
+                                      ElseIf cd.DisplayText = text OrElse TypeOf e.FormattedValue IsNot String Then
                                           e.Paint(e.ClipBounds, DataGridViewPaintParts.All)
                                       Else
                                           e.Paint(e.ClipBounds, DataGridViewPaintParts.All And Not DataGridViewPaintParts.ContentForeground)

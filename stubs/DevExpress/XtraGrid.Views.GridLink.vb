@@ -475,6 +475,13 @@ Namespace DevExpress.XtraGrid.Views.Base
         End Sub
 
         Private Sub Grid_CellPainting(sender As Object, e As DataGridViewCellPaintingEventArgs)
+            If e.RowIndex = -1 AndAlso e.ColumnIndex >= 0 AndAlso ColumnAt(e.ColumnIndex) IsNot Nothing Then
+                Try
+                    If PaintHeader(e, ColumnAt(e.ColumnIndex)) Then e.Handled = True
+                Catch ex As Exception
+                End Try
+                Return
+            End If
             If e.RowIndex < 0 OrElse e.ColumnIndex < 0 OrElse e.RowIndex >= RowCount Then Return
             Dim c As GridColumn = ColumnAt(e.ColumnIndex)
             If c Is Nothing Then Return
@@ -483,6 +490,11 @@ Namespace DevExpress.XtraGrid.Views.Base
             Catch ex As Exception
             End Try
         End Sub
+
+        ' Custom drawing of a column header (the grid view raises CustomDrawColumnHeader); True when it has been painted.
+        Friend Overridable Function PaintHeader(e As DataGridViewCellPaintingEventArgs, column As GridColumn) As Boolean
+            Return False
+        End Function
 
         ' Custom drawing of a cell (the grid view raises CustomDrawCell); True when the cell has been painted.
         Friend Overridable Function PaintCell(e As DataGridViewCellPaintingEventArgs, rowHandle As Integer, column As GridColumn) As Boolean
@@ -493,7 +505,7 @@ Namespace DevExpress.XtraGrid.Views.Base
         Friend Overridable Sub StyleCell(rowHandle As Integer, column As GridColumn, value As Object, ByRef text As String, app As AppearanceObject)
         End Sub
 
-        Private Shared Function IsChecked(c As GridColumn, value As Object) As Boolean
+        Friend Shared Function IsChecked(c As GridColumn, value As Object) As Boolean
             If value Is Nothing OrElse TypeOf value Is DBNull Then Return False
             Dim chk As DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit = TryCast(c.ColumnEdit, DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit)
             If chk IsNot Nothing AndAlso chk.ValueChecked IsNot Nothing AndAlso Not TypeOf chk.ValueChecked Is Boolean Then

@@ -181,7 +181,19 @@ Namespace DevExpress.XtraGrid.Views.BandedGrid
 
         Friend m_band As GridBand
         Public Property RowIndex As Integer
+        ' The place among the band's shown columns; setting it moves the column there.
         Public Property ColVIndex As Integer
+            Get
+                If m_band Is Nothing OrElse Not Visible Then Return -1
+                Return m_band.Columns.Where(Function(c) c.Visible).ToList().IndexOf(Me)
+            End Get
+            Set(value As Integer)
+                If m_band Is Nothing OrElse value < 0 Then Return
+                Dim rest = m_band.Columns.Where(Function(c) c IsNot Me).ToList()
+                Dim shown = rest.Where(Function(c) c.Visible).ToList()
+                m_band.Columns.MoveTo(If(value < shown.Count, rest.IndexOf(shown(value)), rest.Count), Me)
+            End Set
+        End Property
         Public Property AutoFillDown As Boolean
         Public Property RowCount As Integer = 1
 

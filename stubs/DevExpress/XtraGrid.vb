@@ -47,7 +47,7 @@ Namespace DevExpress.XtraGrid
         Friend ReadOnly DetailGrid As New InnerGrid With {.Dock = DockStyle.Bottom, .Height = 160, .Visible = False, .AutoGenerateColumns = False,
             .AllowUserToAddRows = False, .AllowUserToResizeRows = False, .RowHeadersWidth = 30, .BackgroundColor = SystemColors.Window}
         Private ReadOnly DetailSplitter As New Splitter With {.Dock = DockStyle.Bottom, .Visible = False}
-        Private m_detailView As ColumnView
+        Friend m_detailView As ColumnView
 
         Public Sub New()
             Grid.Owner = Me
@@ -190,6 +190,7 @@ Namespace DevExpress.XtraGrid
             DetailSplitter.Visible = True
             DetailGrid.Visible = True
             v.ShowAsDetail(DetailGrid, master, drv.CreateChildView(node.RelationName))
+            If TypeOf master Is Views.Grid.GridView Then CType(master, Views.Grid.GridView).RaiseMasterRowExpanded(master.FocusedRowHandle, drv.Row.Table.ChildRelations.IndexOf(node.RelationName))
         End Sub
 
         Friend Sub HideDetail()

@@ -15,3 +15,4 @@ INSERT INTO HR_tblSetup (CreatorID) VALUES ('ADMIN');
 INSERT INTO HS_tblSetup (CreatorID) VALUES ('ADMIN');
 INSERT INTO HT_tblSetup (CreatorID) VALUES ('ADMIN');
 INSERT INTO AP_tblFindFunc (DataFunc, iRow) VALUES ('Like', 1), ('Not Like', 2), ('=', 3), ('<>', 4), ('>', 5), ('>=', 6), ('<', 7), ('<=', 8);
+INSERT INTO AP_tblVersion (LiveDate) VALUES ('2024-01-01');

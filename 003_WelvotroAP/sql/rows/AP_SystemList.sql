@@ -7,3 +7,7 @@ INSERT INTO AP_tblSystemList (FilterID, CodeID, CodeName1, CodeName2, iRow) VALU
 ('ScrapID', 'UM1', N'Đơn vị tính 1', 'Unit 1', 1), ('ScrapID', 'UM2', N'Đơn vị tính 2', 'Unit 2', 2), ('ScrapID', 'UM3', N'Đơn vị tính 3', 'Unit 3', 3);
 INSERT INTO AP_tblCombo (ComboID, ColField, ColCaption, ColWidth, ColIndex) VALUES
 ('FilterID', 'CodeID', N'Mã', 50, 0), ('FilterID', 'CodeName', N'Tên', 150, 1);
+INSERT INTO AP_tblSystemList (FilterID, CodeID, CodeName1, CodeName2, iRow) VALUES
+('iAuto', '0', N'Ký tự', 'Text', 0), ('iAuto', '1', N'Loại dữ liệu', 'Data set', 1), ('iAuto', '2', N'Đơn vị', 'Branch', 2),
+('iAuto', '3', N'Nghiệp vụ', 'Transaction', 3), ('iAuto', '4', N'Ngày', 'Date', 4), ('iAuto', '5', N'Đối tượng', 'Object', 5),
+('iAuto', '6', N'Tài khoản ngân hàng', 'Bank account', 6), ('iAuto', '7', N'Danh mục', 'List', 7), ('iAuto', '9', N'Mã riêng', 'Custom', 9);

@@ -8,7 +8,8 @@ INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly, IsFilterRow, IsGroupPa
 ('ADSCB', N'Tài khoản tiền', 0, 0, 0, 0),
 ('ADSDM', N'Tài khoản công nợ', 0, 0, 0, 0),
 ('ADSHR', N'Bộ phận', 0, 0, 0, 0),
-('ADT', N'Thiết lập nghiệp vụ', 0, 0, 0, 0);
+('ADT', N'Thiết lập nghiệp vụ', 0, 0, 0, 0),
+('ADUL', N'Line kết nối', 0, 1, 0, 0);
 INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColEditor, ColIndex, IsAllowEdit) VALUES
 ('ADSIM', 'UserID', 'UserID', N'Tài khoản', 80, 4, 0, 0, 0),
 ('ADSIM', 'UserName', 'UserName', N'Tên tài khoản', 150, 4, 0, 1, 0),
@@ -98,4 +99,9 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('ADT', 'iMsg', 'iMsg', N'Thông báo', 70, 1, 1, 7, 1),
 ('ADT', 'iLoad', 'iLoad', N'Nạp', 60, 1, 1, 8, 1),
 ('ADT', 'iInherit', 'iInherit', N'Kế thừa', 60, 1, 1, 9, 1),
-('ADT', 'AutoText', 'AutoText', N'Mẫu số tự động', 120, 4, 0, 10, 1);
+('ADT', 'AutoText', 'AutoText', N'Mẫu số tự động', 120, 4, 0, 10, 1),
+('ADUL', 'UserID', 'UserID', N'Tài khoản', 80, 4, 0, 0, 0),
+('ADUL', 'UserName', 'UserName', N'Tên tài khoản', 180, 4, 0, 1, 0),
+('ADUL', 'LineID1', 'LineID1', N'Line 1', 70, 4, 6, 2, 1),
+('ADUL', 'LineID2', 'LineID2', N'Line 2', 70, 4, 6, 3, 1),
+('ADUL', 'LineID3', 'LineID3', N'Line 3', 70, 4, 6, 4, 1);

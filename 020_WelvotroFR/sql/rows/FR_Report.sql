@@ -36,3 +36,51 @@ INSERT INTO FR_tblFastReport (MRowID, ReportID, ReportName1, ReportName2, Report
 </Report>', 1);
 INSERT INTO FR_tblFastReportSQL (MRowID, DataID, SQLQuery, IsPivot) VALUES
 ('FRADLG01', 'DT1', 'SELECT * FROM [z@OutputName_YY_tmpAction] ORDER BY UserID, CreatedDate', 1);
+-- CLA: the chart of accounts (CL_clsAccountList.ListPrint), with two signers (txtSignerN1 title, txtSignerN3 name: FR_frmFastReportSign).
+INSERT INTO FR_tblFastReport (MRowID, ReportID, ReportName1, ReportName2, ReportTitle1, ReportTitle2, FolderName, FileName, FileSource, iRow) VALUES
+('FRCLA01', 'CLA', N'Danh mục tài khoản', 'Chart of accounts', N'DANH MỤC TÀI KHOẢN', 'CHART OF ACCOUNTS', 'CL', 'CL_rptAccountList.frx', N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="CL_rptAccountList">
+  <Dictionary>
+    <TableDataSource Name="DT1" ReferenceName="Data.DT1" DataType="System.Int32" Enabled="true"/>
+  </Dictionary>
+  <ReportPage Name="Page1">
+    <ReportTitleBand Name="ReportTitle1" Width="718.2" Height="28.35">
+      <TextObject Name="txtTitle" Width="718.2" Height="28.35" Text="DANH MỤC TÀI KHOẢN" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/>
+    </ReportTitleBand>
+    <ColumnHeaderBand Name="ColumnHeader1" Top="32.35" Width="718.2" Height="18.9">
+      <TextObject Name="txtHead1" Width="94.5" Height="18.9" Text="Tài khoản" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead2" Left="94.5" Width="264.6" Height="18.9" Text="Tên tài khoản" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead3" Left="359.1" Width="207.9" Height="18.9" Text="Tên tiếng Anh" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead4" Left="567" Width="94.5" Height="18.9" Text="TK cấp trên" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead5" Left="661.5" Width="56.7" Height="18.9" Text="Loại" Font="Tahoma, 8pt, style=Bold"/>
+    </ColumnHeaderBand>
+    <DataBand Name="Data1" Top="55.25" Width="718.2" Height="18.9" DataSource="DT1">
+      <TextObject Name="txtData1" Width="94.5" Height="18.9" Text="[DT1.AccountID]"/>
+      <TextObject Name="txtData2" Left="94.5" Width="264.6" Height="18.9" Text="[DT1.AccountName1]"/>
+      <TextObject Name="txtData3" Left="359.1" Width="207.9" Height="18.9" Text="[DT1.AccountName2]"/>
+      <TextObject Name="txtData4" Left="567" Width="94.5" Height="18.9" Text="[DT1.ParentID]"/>
+      <TextObject Name="txtData5" Left="661.5" Width="56.7" Height="18.9" Text="[DT1.iAccount]"/>
+    </DataBand>
+    <ReportSummaryBand Name="ReportSummary1" Top="78.15" Width="718.2" Height="56.7">
+      <TextObject Name="txtSigner11" Left="37.8" Width="264.6" Height="18.9" Text="Người lập biểu" HorzAlign="Center" Font="Tahoma, 9pt, style=Bold"/>
+      <TextObject Name="txtSigner13" Left="37.8" Top="37.8" Width="264.6" Height="18.9" HorzAlign="Center"/>
+      <TextObject Name="txtSigner21" Left="415.8" Width="264.6" Height="18.9" Text="Kế toán trưởng" HorzAlign="Center" Font="Tahoma, 9pt, style=Bold"/>
+      <TextObject Name="txtSigner23" Left="415.8" Top="37.8" Width="264.6" Height="18.9" HorzAlign="Center"/>
+    </ReportSummaryBand>
+  </ReportPage>
+</Report>', 1);
+INSERT INTO FR_tblFastReportSQL (MRowID, DataID, SQLQuery, IsPivot) VALUES
+('FRCLA01', 'DT1', 'SELECT a.AccountID, a.AccountName1, a.AccountName2, a.ParentID, a.iAccount FROM CL_tblAccountList a ORDER BY a.AccountID', 1);
+-- HRE3: the labour contract, a Word template (FR_frmWordPrint) filled from the row HR_prtEmpContract writes; [Field] marks each value.
+INSERT INTO FR_tblWordReport (MRowID, ReportID, ReportName, ReportTitle, SQLQuery, FolderName, FileName, FileSource, iRow) VALUES
+('FWHRE301', 'HRE3', N'Hợp đồng lao động', N'HỢP ĐỒNG LAO ĐỘNG', 'SELECT * FROM [z@OutputName_HR_prtEmpContract]', 'HR', 'HR_EmpContract.rtf',
+'{\\rtf1\\ansi\\deff0{\\fonttbl{\\f0 Times New Roman;}}\\f0\\fs24
+\\qc\\b H\\u7906?P \\u272?\\u7890?NG LAO \\u272?\\u7896?NG\\b0\\par
+\\qc Ng\\u224?y [PrintDateD] th\\u225?ng [PrintDateM] n\\u259?m [PrintDateY]\\par\\par
+\\ql Ng\\u432?\\u7901?i lao \\u273?\\u7897?ng: [EmpName] (m\\u227? [EmpID])\\par
+Ng\\u224?y sinh: [BirthDay]\\par
+CMND/CCCD: [IDCard], c\\u7845?p ng\\u224?y [IDDate] t\\u7841?i [IDPlace]\\par
+\\u272?\\u7883?a ch\\u7881?: [PermanentAddr]\\par
+B\\u7897? ph\\u7853?n: [DepartName] - Ch\\u7913?c danh: [JobTitleName1]\\par
+Ng\\u224?y v\\u224?o l\\u224?m: [JoinDate]\\par
+}', 1);

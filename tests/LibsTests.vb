@@ -1,0 +1,224 @@
+Imports DevExpress.XtraGrid.Views.Grid
+Imports System.Drawing
+
+<Collection("Program")>
+Public Class LibsTests
+
+    <Fact>
+    Public Sub FindBar_FindsTheRowsOfItsConditionOnTheUserList()
+        Session.UserAdd("TLIBS1", "p", False)
+        Dim screen = Session.Open("ADU")
+        Dim bar = Session.Find(Of JS_FindBar)(screen, "JS_FindBar1")
+        Dim terms = Session.Find(Of GridView)(bar, "dgvList")
+        terms.SetRowCellValue(RowOf(terms, "DataField", "UserID"), "DataValue", "TLIBS1*")
+        Session.Press(screen, "btnFind")
+        Dim grid = Session.Find(Of GridView)(screen, "dgvList")
+        Assert.Equal(1, grid.RowCount)
+        Assert.Equal("TLIBS1", grid.GetRowCellValue(0, "UserID"))
+        Assert.Equal("TLIBS1", Session.Find(Of Control)(screen, "txtUserID").Text)
+    End Sub
+
+    <Fact>
+    Public Sub FindBar_BlanksAndLeavesOutAValueThatDoesNotFitItsField()
+        Session.UserAdd("TLIBS1", "p", False)
+        Dim screen = Session.Open("ADU")
+        Dim terms = Session.Find(Of GridView)(Session.Find(Of JS_FindBar)(screen, "JS_FindBar1"), "dgvList")
+        terms.SetRowCellValue(RowOf(terms, "DataField", "UserID"), "DataValue", "TLIBS1")
+        terms.SetRowCellValue(RowOf(terms, "DataField", "IsLocked"), "DataValue", "x")
+        Session.Press(screen, "btnFind")
+        Assert.Equal("", terms.GetRowCellValue(RowOf(terms, "DataField", "IsLocked"), "DataValue"))
+        Assert.Equal(" WHERE (UserID Like N'TLIBS1')", Session.Find(Of JS_FindBar)(screen, "JS_FindBar1").Where)
+        Assert.Equal(1, Session.Find(Of GridView)(screen, "dgvList").RowCount)
+    End Sub
+
+    <Fact>
+    Public Sub GridSelection_IsTheFirstColumnOfTheItemListsBandedGrid()
+        Dim screen = Session.Open("CLI")
+        Dim grid = Session.Find(Of DevExpress.XtraGrid.Views.BandedGrid.BandedGridView)(screen, "dgbList")
+        Assert.Equal("ColumnSelection", grid.VisibleColumns(0).FieldName)
+        Assert.Same(grid.Bands(0), CType(grid.VisibleColumns(0), DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn).OwnerBand)
+    End Sub
+
+    <Fact>
+    Public Sub ActionBar_ButtonsFollowTheFormsStatusAndTheUsersRights()
+        Session.UserAdd("TLIBS2", "p", False)
+        Dim rights As New Welvotro.AD.AD_clsMenuAllow With {.UserID = "TLIBS2", .ModuleID = "AD"}
+        rights.DataLoad()
+        Dim row = rights.DataList.Select("BranchID='CN01' AND MenuID='ADB'")(0)
+        row("IsRun") = True : row("IsEdit") = True : row("IsAdd") = False : row("IsDel") = False
+        Assert.True(rights.DataSave())
+        Try
+            Assert.True(Welvotro.frmLogin.LogIn("TLIBS2", "p"))
+            Dim screen = Session.Open("ADB")
+            Assert.Equal({False, True, False, False, False, True}, Buttons(screen))
+            Session.Press(screen, "btnEdit")
+            Assert.Equal({False, False, False, True, True, False}, Buttons(screen))
+            Using Click("btnOK")
+                Session.Press(screen, "btnUndo")
+            End Using
+            Assert.Equal(1, CType(screen, JS_Form).iStatus)
+            Assert.Equal({False, True, False, False, False, True}, Buttons(screen))
+        Finally
+            Welvotro.frmLogin.LogIn("ADMIN", "admin123")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub DeleteConfirm_NoKeepsTheUserAndYesDeletesIt()
+        Session.UserAdd("TLIBS3", "p", False)
+        Dim screen = Session.Open("ADU")
+        Dim terms = Session.Find(Of GridView)(Session.Find(Of JS_FindBar)(screen, "JS_FindBar1"), "dgvList")
+        terms.SetRowCellValue(RowOf(terms, "DataField", "UserID"), "DataValue", "TLIBS3")
+        Session.Press(screen, "btnFind")
+        Dim grid = Session.Find(Of GridView)(screen, "dgvList")
+        Using Click("btnCancel")
+            Session.Press(screen, "btnDel")
+        End Using
+        Assert.Equal(1, grid.RowCount)
+        Using Click("btnOK")
+            Session.Press(screen, "btnDel")
+        End Using
+        Assert.Equal(0, grid.RowCount)
+        Dim users As New Welvotro.AD.AD_clsUserList
+        users.ListLoad(" WHERE (UserID='TLIBS3')")
+        Assert.Equal(0, users.ListData.Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub GridLayout_ColumnShownOrHiddenInTheColumnSettingsIsSoNextSession()
+        Dim screen = Session.Open("CLQ")
+        Dim grid = Session.Find(Of GridView)(screen, "dgvList")
+        Dim shown = grid.Columns("ProvinceName").Visible
+        Dim menu As New DevExpress.XtraGrid.Menu.GridViewMenu(grid)
+        CType(grid, JS_GridView).MenuShowing(New DevExpress.XtraGrid.Views.Grid.PopupMenuShowingEventArgs(GridMenuType.Row, menu,
+            New DevExpress.XtraGrid.Views.Grid.ViewInfo.GridHitInfo With {.HitTest = DevExpress.XtraGrid.Views.Grid.ViewInfo.GridHitTest.RowCell, .RowHandle = 0}, Point.Empty))
+        Using WhenShown(Of AP_GridHide)(Sub(editor)
+                                            Session.Press(editor, "btnEdit")
+                                            Dim columns = Session.Find(Of GridView)(editor, "dgvDetail")
+                                            columns.SetRowCellValue(RowOf(columns, "ColName", "ProvinceName"), "IsVisible", Not shown)
+                                            Session.Press(editor, "btnSave")
+                                            Session.Press(editor, "btnClose")
+                                        End Sub)
+            menu.Items.Cast(Of DevExpress.Utils.Menu.DXMenuItem).Single(Function(m) "mnuHide".Equals(m.Tag)).OnClick()
+        End Using
+        Program.SetupLoad()
+        grid = Session.Find(Of GridView)(Session.Open("CLQ"), "dgvList")
+        Assert.Equal(Not shown, grid.Columns("ProvinceName").Visible)
+    End Sub
+
+    <Fact>
+    Public Sub ImportExcel_TheSheetsRowsLandInTheDistrictList()
+        Dim file = IO.Path.Combine(IO.Path.GetTempPath(), "CLQ.xlsx")
+        Dim districts As New Welvotro.CL.CL_clsDistrictList
+        districts.ListLoad(" WHERE (DistrictID='TQLIBS')")
+        If districts.ListData.Rows.Count > 0 Then districts.ListDel()
+        WriteXlsx(file, "CL_tmpDistrictList", {"DistrictID", "DistrictName", "ProvinceID"}, {"TQLIBS", "Quận thử", ""})
+        Dim screen = Session.Open("CLQ")
+        Using WhenShown(Of AP_ImportExcel)(Sub(import)
+                                               Session.Find(Of Control)(import, "txtFile").Text = file
+                                               Session.Find(Of JS_ActionBar)(import, "JS_ActionBar1").SaveEnable = True
+                                               Session.Press(import, "btnSave")
+                                               Session.Find(Of GridView)(import, "dgvSheet").SelectRow(0)
+                                               Session.Press(import, "btnSave")
+                                           End Sub)
+            Dim tool = Session.Find(Of JS_Button)(screen, "btnTool")
+            tool.MenuStrip.Items("btnExcel").PerformClick()
+        End Using
+        Dim grid = Session.Find(Of GridView)(screen, "dgvList")
+        Assert.Equal(1, grid.RowCount)
+        Assert.Equal("Quận thử", grid.GetRowCellValue(0, "DistrictName"))
+    End Sub
+
+    <Fact>
+    Public Sub LangForm_EnglishTextSavedThereIsTheScreensCaptionInEnglish()
+        Dim screen = CType(Session.Open("CLQ"), JS_Form)
+        Using WhenShown(Of JS_LangForm)(Sub(lang)
+                                            Session.Press(lang, "btnEdit")
+                                            Dim texts = Session.Find(Of GridView)(lang, "dgvList")
+                                            texts.SetRowCellValue(RowOf(texts, "CtrlName", screen.Name), "Text2", "District list")
+                                            Session.Press(lang, "btnSave")
+                                            Session.Press(lang, "btnClose")
+                                        End Sub)
+            Call New JS_LangForm With {.Form = screen}.ShowDialog()
+        End Using
+        JS_LangID = "EG"
+        Try
+            Assert.Equal("District list", Session.Open("CLQ").Text)
+        Finally
+            JS_LangID = "VN"
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub DigitalSign_WithoutAUsbTokenSaysSoAndWritesNoSignedFile()
+        Dim signed = IO.Path.Combine(IO.Path.GetTempPath(), "TLIBS_Signed.pdf")
+        IO.File.Delete(signed)
+        Dim message As String = Nothing
+        Using WhenShown(Of JS_MsgShow)(Sub(box)
+                                           message = box.Msg
+                                           box.DialogResult = DialogResult.OK
+                                       End Sub)
+            Assert.False(New JS_DigitalSign With {.PdfFileName1 = signed.Replace("_Signed", ""), .PdfFileName2 = signed, .Signer = "ADMIN", .PinCode = "1234"}.USBToken())
+        End Using
+        Assert.Contains("USB Token not found", message)
+        Assert.False(IO.File.Exists(signed))
+    End Sub
+
+    ' Runs the action on the first dialog of that type that opens meanwhile, as the user working in it.
+    Private Shared Function WhenShown(Of T As Form)(action As Action(Of T)) As IDisposable
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   Dim dialog = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(f) f.Modal AndAlso f.Visible)
+                                   If dialog Is Nothing Then Return
+                                   timer.Stop()
+                                   action(dialog)
+                               End Sub
+        timer.Start()
+        Return timer
+    End Function
+
+    ' A workbook of one sheet: a header row and the rows given.
+    Private Shared Sub WriteXlsx(file As String, sheet As String, ParamArray rows As String()())
+        Dim xml = Function(body As String) "<?xml version=""1.0"" encoding=""UTF-8""?>" & body
+        Dim cells = String.Concat(rows.Select(Function(r) "<row>" & String.Concat(r.Select(Function(v) "<c t=""inlineStr""><is><t>" & Security.SecurityElement.Escape(v) & "</t></is></c>")) & "</row>"))
+        Dim ns = "http://schemas.openxmlformats.org/"
+        Dim zips = Reflection.Assembly.Load("System.IO.Compression, Version=4.0.0.0, Culture=neutral, PublicKeyToken=b77a5c561934e089")
+        Dim zip As Object = Activator.CreateInstance(zips.GetType("System.IO.Compression.ZipArchive"), IO.File.Create(file), [Enum].ToObject(zips.GetType("System.IO.Compression.ZipArchiveMode"), 1))
+        For Each part In {({"[Content_Types].xml", "<Types xmlns=""" & ns & "package/2006/content-types""><Default Extension=""rels"" ContentType=""application/vnd.openxmlformats-package.relationships+xml""/><Default Extension=""xml"" ContentType=""application/xml""/><Override PartName=""/xl/workbook.xml"" ContentType=""application/vnd.openxmlformats-officedocument.spreadsheetml.sheet.main+xml""/><Override PartName=""/xl/worksheets/sheet1.xml"" ContentType=""application/vnd.openxmlformats-officedocument.spreadsheetml.worksheet+xml""/></Types>"}),
+                          ({"_rels/.rels", "<Relationships xmlns=""" & ns & "package/2006/relationships""><Relationship Id=""rId1"" Type=""" & ns & "officeDocument/2006/relationships/officeDocument"" Target=""xl/workbook.xml""/></Relationships>"}),
+                          ({"xl/workbook.xml", "<workbook xmlns=""" & ns & "spreadsheetml/2006/main"" xmlns:r=""" & ns & "officeDocument/2006/relationships""><sheets><sheet name=""" & sheet & """ sheetId=""1"" r:id=""rId1""/></sheets></workbook>"}),
+                          ({"xl/_rels/workbook.xml.rels", "<Relationships xmlns=""" & ns & "package/2006/relationships""><Relationship Id=""rId1"" Type=""" & ns & "officeDocument/2006/relationships/worksheet"" Target=""worksheets/sheet1.xml""/></Relationships>"}),
+                          ({"xl/worksheets/sheet1.xml", "<worksheet xmlns=""" & ns & "spreadsheetml/2006/main""><sheetData>" & cells & "</sheetData></worksheet>"})}
+            Using w As New IO.StreamWriter(CType(zip.CreateEntry(part(0)).Open(), IO.Stream))
+                w.Write(xml(part(1)))
+            End Using
+        Next
+        zip.Dispose()
+    End Sub
+
+    ' Add, Edit, Delete, Undo, Save, Close of the screen's action bar: enabled or not.
+    Private Shared Function Buttons(screen As Form) As Boolean()
+        Return {"btnAdd", "btnEdit", "btnDel", "btnUndo", "btnSave", "btnClose"}.Select(Function(b) Session.Find(Of Control)(screen, b).Enabled).ToArray()
+    End Function
+
+    ' Clicks that button of the message box or dialog that opens meanwhile, as the user does.
+    Private Shared Function Click(button As String) As IDisposable
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   For Each f In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToArray()
+                                       Dim b = f.Controls.Find(button, True)
+                                       If b.Length > 0 AndAlso b(0).Visible Then CType(b(0), Button).PerformClick()
+                                   Next
+                               End Sub
+        timer.Start()
+        Return timer
+    End Function
+
+    Private Shared Function RowOf(view As GridView, field As String, value As Object) As Integer
+        For i = 0 To view.RowCount - 1
+            If Equals(view.GetRowCellValue(i, field), value) Then Return i
+        Next
+        Throw New ArgumentException(value & " is not in " & field)
+    End Function
+
+End Class

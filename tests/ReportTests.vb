@@ -1,0 +1,250 @@
+Imports Welvotro.FR
+
+<Collection("Program")>
+Public Class ReportTests
+
+    <Fact>
+    Public Sub ActionLog_PrintShowsTheLoggedRowsInThePreview()
+        Dim entry = LogAction("T")
+        MenuItem(Session.Open("ADLG"), "btnTool", "btnPrt")
+        Session.Press(Shown(Of Welvotro.AD.YY_rptAction)(), "btnPrint")
+        Assert.Contains(entry, PreviewText(Shown(Of FR_frmMaster)()))
+    End Sub
+
+    <Fact>
+    Public Sub AccountList_PrintShowsTheSavedAccountInThePreview()
+        SaveAccount("T9992", "Tiền in thử")
+        Session.Press(Session.Open("CLA"), "btnPrint")
+        Assert.Contains("Tiền in thử", PreviewText(Shown(Of FR_frmMaster)()))
+    End Sub
+
+    <Fact>
+    Public Sub AccountList_EnglishTextsSavedOnThePreviewPrintInEnglish()
+        Dim title = "CHART OF ACCOUNTS " & Now.Ticks Mod 100000000
+        SaveAccount("T9992", "Tiền in thử")
+        Session.Press(Session.Open("CLA"), "btnPrint")
+        Using WhenShown(Of FR_frmFastReportLang)(Sub(lang)
+                                                     Session.Press(lang, "btnEdit")
+                                                     Dim grid = Session.Find(Of DevExpress.XtraGrid.Views.Grid.GridView)(lang, "dgvList")
+                                                     For i = 0 To grid.RowCount - 1
+                                                         If CStr(grid.GetRowCellValue(i, "ObjectName")) = "txtTitle" Then grid.SetRowCellValue(i, "ObjectText2", title)
+                                                     Next
+                                                     Session.Press(lang, "btnSave")
+                                                 End Sub)
+            PressTool(Shown(Of FR_frmMaster)(), "Hiệu chỉnh ngôn ngữ")
+        End Using
+        PressTool(Shown(Of FR_frmMaster)(), "English")
+        Assert.Contains(title, PreviewText(Shown(Of FR_frmMaster)()))
+    End Sub
+
+    <Fact>
+    Public Sub AccountList_PdfExportHoldsTheSavedAccount()
+        Dim file = IO.Path.Combine(IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "fr-exports")).FullName, "CLA.pdf")
+        IO.File.Delete(file)
+        SaveAccount("T9993", "Tiền xuất thử")
+        Session.Press(Session.Open("CLA"), "btnPrint")
+        Using ChooseFile(file)
+            PressTool(Shown(Of FR_frmMaster)(), "PDFExport")
+        End Using
+        Assert.Contains("(T9993 ", IO.File.ReadAllText(file))
+    End Sub
+
+    <Fact>
+    Public Sub AccountList_UserPrinterSavedFromThePreviewComesBackOnReopen()
+        Dim printer = "Printer " & Now.Ticks Mod 100000000, saved As Object = Nothing
+        SaveAccount("T9992", "Tiền in thử")
+        Session.Press(Session.Open("CLA"), "btnPrint")
+        For Each value In {printer, Nothing}
+            Using WhenShown(Of FR_frmFastReportUser)(Sub(user)
+                                                         Dim grid = Session.Find(Of DevExpress.XtraGrid.Views.Grid.GridView)(user, "dgvDetail")
+                                                         If value IsNot Nothing Then
+                                                             Session.Press(user, "btnEdit")
+                                                             grid.SetRowCellValue(0, "Printer", value)
+                                                             Session.Press(user, "btnSave")
+                                                         End If
+                                                         saved = grid.GetRowCellValue(0, "Printer")
+                                                         user.Close()
+                                                     End Sub)
+                PressTool(Shown(Of FR_frmMaster)(), "mnuSave")
+            End Using
+        Next
+        Assert.Equal(printer, saved)
+    End Sub
+
+    <Fact>
+    Public Sub ActionLog_PivotWritesTheLoggedRowsAndASavedPivotFileRefillsWithNewOnes()
+        Dim first = LogAction("P")
+        Dim file = IO.Path.Combine(IO.Path.GetTempPath(), "YY_rptAction.xlsx")
+        IO.File.Delete(file)
+        MenuItem(Session.Open("ADLG"), "btnTool", "btnPrt")
+        Session.Press(Shown(Of Welvotro.AD.YY_rptAction)(), "btnPivot")
+        Assert.Contains(first, SheetText(file))
+        Dim saved = IO.Path.Combine(IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "fr-pivots")).FullName, "ActionPivot.xlsx")
+        IO.File.Copy(file, saved, True)
+        Dim second = LogAction("P")
+        Session.Press(Shown(Of Welvotro.AD.YY_rptAction)(), "btnPrint")
+        Using ChooseFile(saved)
+            PressTool(Shown(Of FR_frmMaster)(), "btnExcelPivot2")
+        End Using
+        Assert.Contains(second, SheetText(IO.Path.Combine(IO.Path.GetTempPath(), "ActionPivot.xlsx")))
+    End Sub
+
+    <Fact>
+    Public Sub EmployeeList_ContractPrintFillsTheWordTemplateWithTheSavedEmployee()
+        Session.Open("ADLG") ' a main window: HRE, whose print this is, stops before its list (part-requests)
+        Dim employees As New Welvotro.HR.HR_clsEmpList With {.iSave = 2}
+        employees.ListLoad(" WHERE (E.EmpID='TWORD1')")
+        If employees.ListCount() > 0 Then employees.ListDel()
+        employees.ListLoad(" WHERE (E.EmpID='TWORD1')")
+        Dim row = employees.ListAdd()
+        row("EmpID") = "TWORD1" : row("EmpName") = "Nguyễn Văn Thử"
+        Assert.True(employees.ListSave())
+        Using WhenShown(Of Welvotro.HR.HR_prtEmpList)(Sub(choice)
+                                                          Dim radio = Session.Find(Of Control)(choice, "JS_RadioGroup1")
+                                                          radio.GetType().GetProperty("EditValue").SetValue(radio, "HRE3")
+                                                          Session.Press(choice, "btnPrint")
+                                                      End Sub)
+            employees.ListPrint()
+        End Using
+        Dim text = Session.Find(Of Control)(Shown(Of FR_frmWordPrint)(), "RichEditControl1").Text
+        Assert.Contains("Người lao động: Nguyễn Văn Thử (mã TWORD1)", text)
+        Assert.Contains(String.Format("Ngày {0:dd} tháng {0:MM} năm {0:yyyy}", Today), text)
+        Assert.DoesNotContain("[", text)
+    End Sub
+
+    <Fact>
+    Public Sub AccountList_SignersSavedOnThePreviewArePrintedOnTheReport()
+        Dim signer = "Lập " & Now.Ticks Mod 100000000
+        SaveAccount("T9992", "Tiền in thử")
+        Session.Press(Session.Open("CLA"), "btnPrint")
+        Using WhenShown(Of FR_frmFastReportSign)(Sub(sign)
+                                                     Session.Press(sign, "btnEdit")
+                                                     Session.Enter(sign, "txtSigner1", signer)
+                                                     Session.Press(sign, "btnSave")
+                                                 End Sub)
+            PressTool(Shown(Of FR_frmMaster)(), "Người ký chứng từ")
+        End Using
+        Assert.Contains(signer, PreviewText(Shown(Of FR_frmMaster)()))
+        Session.Press(Session.Open("CLA"), "btnPrint")
+        Assert.Contains(signer, PreviewText(Shown(Of FR_frmMaster)()))
+    End Sub
+
+    <Fact>
+    Public Sub SignedDocument_RecordsTheSignerAndShowsItOnReopen()
+        Dim document = "S" & Now.Ticks Mod 100000000
+        Session.Open("CLA")
+        Dim signed As String = Nothing
+        For i = 1 To 2
+            Using WhenShown(Of FR_frmFastReportSigned)(Sub(sign)
+                                                           If i = 1 Then Session.Press(sign, "btnSign1")
+                                                           signed = Session.Find(Of Control)(sign, "txtSign1").Text
+                                                           sign.Close()
+                                                       End Sub)
+                FR_MenuFR.ReportShow(New JS_ParaFR With {.ReportID = "CLA", .MenuID = "CLA", .MRowID = document, .EntryID = document, .IsSignature = True}) ' as the vouchers' prints do
+                PressTool(Shown(Of FR_frmMaster)(), "Ký chứng từ")
+            End Using
+            Assert.StartsWith(JS_LoginName, signed)
+        Next
+    End Sub
+
+    Private Shared Sub SaveAccount(id As String, name As String)
+        Dim accounts As New Welvotro.CL.CL_clsAccountList With {.iSave = 2}
+        accounts.ListLoad(" WHERE (AccountID='" & id & "')")
+        If accounts.ListData.Rows.Count > 0 Then accounts.ListDel()
+        Dim row = accounts.ListAdd()
+        row("AccountID") = id : row("AccountName1") = name : row("iAccount") = 1
+        Assert.True(accounts.ListSave())
+    End Sub
+
+    Private Shared Function LogAction(prefix As String) As String
+        Dim entry = prefix & Now.Ticks Mod 100000000
+        Welvotro.AP.Func.YY_ActionLogs(New JS_ParaFR With {.MenuID = "ADB", .MRowID = entry, .EntryID = entry, .CustomText = "Edit"})
+        Return entry
+    End Function
+
+    ''' <summary>Does act on the next modal form of type T that opens, as the user working in it; one that
+    ''' stays open two seconds after is thrown away, so that the test fails instead of waiting.</summary>
+    Private Shared Function WhenShown(Of T As Form)(act As Action(Of T)) As IDisposable
+        Dim timer As New Timer With {.Interval = 100}
+        Dim acted As T = Nothing, ticks = 0
+        AddHandler timer.Tick, Sub()
+                                   If acted IsNot Nothing Then
+                                       ticks += 1
+                                       If ticks < 20 Then Return
+                                       timer.Stop()
+                                       If Not acted.IsDisposed AndAlso acted.Visible Then acted.Dispose()
+                                       Return
+                                   End If
+                                   acted = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(f) f.Modal)
+                                   If acted IsNot Nothing Then act(acted)
+                               End Sub
+        timer.Start()
+        Return timer
+    End Function
+
+    ''' <summary>Answers a file dialog with this file, as a user typing its name and pressing Open or Save.</summary>
+    Private Shared Function ChooseFile(file As String) As IDisposable
+        Return WhenShown(Of Form)(Sub(dialog)
+                                      dialog.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown AndAlso c.GetType() Is GetType(ComboBox)).Text = file
+                                      dialog.Controls.OfType(Of Button).First(Function(b) b.Text = "Open" OrElse b.Text = "Save").PerformClick()
+                                  End Sub)
+    End Function
+
+    ''' <summary>The data sheet of an .xlsx (late-bound: the tests reference no zip assembly).</summary>
+    Private Shared Function SheetText(file As String) As String
+        Dim zipFile = Reflection.Assembly.Load("System.IO.Compression.FileSystem, Version=4.0.0.0, Culture=neutral, PublicKeyToken=b77a5c561934e089").GetType("System.IO.Compression.ZipFile")
+        Dim zip As Object = zipFile.GetMethod("OpenRead").Invoke(Nothing, {file})
+        Try
+            Using reader As New IO.StreamReader(CType(zip.GetEntry("xl/worksheets/sheet1.xml").Open(), IO.Stream))
+                Return reader.ReadToEnd()
+            End Using
+        Finally
+            zip.Dispose()
+        End Try
+    End Function
+
+    ''' <summary>Presses a button of the preview's toolbar (or of its drop-downs) by its name or text.</summary>
+    Private Shared Sub PressTool(screen As Form, name As String)
+        Dim bar = Session.Find(Of FastReport.Preview.PreviewControl)(screen, "prcFastReport").ToolBar
+        Dim items = CType(bar, ToolStrip).Items.Cast(Of ToolStripItem).ToList()
+        Do
+            Dim item = items.FirstOrDefault(Function(i) i.Name = name OrElse i.Text = name)
+            If item IsNot Nothing Then item.PerformClick() : Application.DoEvents() : Return
+            items = items.OfType(Of ToolStripDropDownItem).SelectMany(Function(i) i.DropDownItems.Cast(Of ToolStripItem)).ToList()
+        Loop While items.Count > 0
+        Throw New ArgumentException(name & " is not on the toolbar")
+    End Sub
+
+    ''' <summary>Clicks an item of a button's drop-down menu.</summary>
+    Private Shared Sub MenuItem(screen As Control, button As String, item As String)
+        Session.Find(Of JS_Button)(screen, button).MenuStrip.Items(item).PerformClick()
+        Application.DoEvents()
+    End Sub
+
+    Private Shared Function Shown(Of T As Form)() As T
+        Application.DoEvents()
+        Return Application.OpenForms.OfType(Of T).Last()
+    End Function
+
+    ''' <summary>Every text and cell that the report's preview shows.</summary>
+    Private Shared Function PreviewText(screen As Form) As String
+        Dim texts As New List(Of String)
+        Dim walk As Action(Of Control) = Sub(c)
+                                             If TypeOf c Is DataGridView Then
+                                                 For Each row As DataGridViewRow In CType(c, DataGridView).Rows
+                                                     For Each cell As DataGridViewCell In row.Cells
+                                                         texts.Add(CStr(If(cell.FormattedValue, "")))
+                                                     Next
+                                                 Next
+                                             ElseIf TypeOf c Is Label Then
+                                                 texts.Add(c.Text)
+                                             End If
+                                             For Each child As Control In c.Controls
+                                                 walk(child)
+                                             Next
+                                         End Sub
+        walk(Session.Find(Of Control)(screen, "prcFastReport"))
+        Return String.Join(vbLf, texts)
+    End Function
+
+End Class
