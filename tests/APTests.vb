@@ -219,7 +219,7 @@ Public Class APTests
     Public Sub MenuTran_OpensTheMenuBeforeTheAtSignAndNothingWithoutIt()
         Dim main = Session.Open("TEMP1").MdiParent
         Welvotro.AP.AP_Menu.FR_Tran(New JS_ParaFR With {.EntryID = "@TEMP2"})
-        Assert.Equal(1, main.MdiChildren.Length)
+        Assert.Equal(1, main.MdiChildren.Count(Function(f) Not TypeOf f Is Welvotro.AD.AD_frmDashboard))
         Welvotro.AP.AP_Menu.FR_Tran(New JS_ParaFR With {.EntryID = "TEMP2@APT1"})
         Assert.IsType(Of Welvotro.AP.AP_frmTemplate)(main.MdiChildren.Last())
     End Sub

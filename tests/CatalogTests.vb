@@ -150,6 +150,19 @@ Public Class CatalogTests
     End Sub
 
     <Fact>
+    Public Sub LastRow_DeletesAndLeavesTheScreenEmpty()
+        Exec("DELETE FROM CL_tblItemSize")
+        Exec("INSERT INTO CL_tblItemSize (SizeID, SizeName1) VALUES ('T9IZ', 'Cỡ thử')")
+        Using Session.Answer(DialogResult.Yes)
+            Dim screen = CType(Session.Open("CLIZ"), JS_Form)
+            Session.Press(screen, "btnDel")
+            Assert.Equal(0, Session.Find(Of GridView)(screen, "dgvList").RowCount)
+            Assert.Equal(0, CInt(screen.iStatus))
+            Assert.Equal(0, Session.Find(Of GridView)(Session.Open("CLIZ"), "dgvList").RowCount)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ZoneList_FindsByTheCodeTypedInTheFindBar()
         Parents()
         Exec("INSERT IGNORE INTO CL_tblZoneList (ZoneID, ZoneName1, NationID) VALUES ('T8X', 'Vùng khác', 'T9N')")

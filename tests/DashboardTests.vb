@@ -32,16 +32,13 @@ Public Class DashboardTests
         Return msg
     End Function
 
-    ''' <summary>A new main window with its dashboard, opened as the main window does where it doesn't yet.</summary>
+    ''' <summary>A new main window, with the dashboard it opens.</summary>
     Private Shared Function DashboardOpen() As AD_frmDashboard
         For Each old In Application.OpenForms.OfType(Of frmMain).ToArray()
             old.Dispose()
         Next
         Dim main As New frmMain
         main.Show()
-        If Not main.MdiChildren.OfType(Of AD_frmDashboard).Any() Then
-            With New AD_frmDashboard : .MdiParent = main : .Show() : End With
-        End If
         Application.DoEvents()
         Return main.MdiChildren.OfType(Of AD_frmDashboard).Single()
     End Function

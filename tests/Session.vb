@@ -37,7 +37,7 @@ Public Class Session
         JS_dtAllow = Nothing
         Welvotro.AP.AP_Menu.MenuMdi(New JS_MenuAllow With {.MenuID = code})
         Application.DoEvents()
-        Return main.MdiChildren.Single()
+        Return main.MdiChildren.Single(Function(f) Not TypeOf f Is AD_frmDashboard)
     End Function
 
     ''' <summary>A control or component of a screen by its designer name.</summary>

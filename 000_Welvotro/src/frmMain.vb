@@ -9,6 +9,10 @@ Public Class frmMain
         JS_MainForm = Me
         Text = "Welvotro ERP - " & JS_LoginName & " - " & JS_BranchID & " - " & JS_PeriodID
         AD_ucMenu1.MenuLoad()
+        With New AD.AD_frmDashboard
+            .MdiParent = Me
+            .Show()
+        End With
     End Sub
 
     ''' <summary>AD_ucMenu calls this, late bound, with the link of the menu entry it opened.</summary>

@@ -229,6 +229,8 @@ Public Class AP_EntryBar
         ' With no MRowID, this returns before the veto check and without raising ButtonAftClick.
         If ParaFR.MRowID.Equals("") Then Exit Sub
         If Not btnMsg.Tag.Equals("Deny") Then
+            ' Screens set MenuID, BranchID and MRowID and call this straight after a save: the bar loads that entry first.
+            DataLoad()
             With New AP_frmMsg
                 .PRowID = ""
                 .MenuID = ParaFR.MenuID

@@ -40,6 +40,9 @@ Namespace DevExpress.XtraTab
         Inherits TabPage
         Private _visible As Boolean = True, _enabled As Boolean = True
         Friend Owner As XtraTabControl
+        ' The captions that Libs' language form keeps on a page (the first one and the translated one).
+        Public Property Text1 As String
+        Public Property Text2 As String
         Public ReadOnly Property Appearance As New PageAppearance
         Public Property Tooltip As String
             Get
