@@ -4,7 +4,8 @@ Imports Welvotro.FR
 
 ''' <summary>
 ''' Report screen: settlement paid to employees who quit. The filter panel fills ParaFR; the procedure named after the screen
-''' returns the rows for the grid, or fills [z<OutputName>_HA_rptPaymentD] for the report and the pivot.
+''' returns the rows for the grid, or fills [z<OutputName>_<procedure>] for the report and the pivot. The other HA reports with
+''' these filters (HA_rptPitSheet, HA_rptSalaryDiff, HA_rptScanSheet, HA_rptTimeDiff) are this screen under their own name.
 ''' </summary>
 Public Class HA_rptPaymentD
     Private Property DataDetail As New DataTable
@@ -54,7 +55,7 @@ Public Class HA_rptPaymentD
                     .PivotFile = Me.Name
                     .Date1 = ParaFR.Date1
                     .Date2 = ParaFR.Date2
-                    .PivotStr = "SELECT * FROM [z" & JS_OutputName & "_HA_rptPaymentD]"
+                    .PivotStr = "SELECT * FROM [z" & JS_OutputName & "_" & Name & "]"
                 End With
                 MenuFR.PivotShow(_clsPivot)
             Case Else
@@ -66,7 +67,7 @@ Public Class HA_rptPaymentD
         Try
             With JS_SVR
                 .SqlCmdType = CommandType.StoredProcedure
-                .SqlText = "HA_rptPaymentD"
+                .SqlText = Name
                 .SqlParaClear()
                 .SqlParaAdd("@SessionID", ParaFR.SessionID)
                 .SqlParaAdd("@PeriodID", ParaFR.PeriodID)
