@@ -25,14 +25,14 @@ Public Class CatalogTests
         Dim failed As Exception = Nothing
         Dim timer As New Timer With {.Interval = 100}
         AddHandler timer.Tick, Sub()
-                                   Dim f = Application.OpenForms.OfType(Of T).FirstOrDefault()
+                                   Dim f = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Modal)
                                    If f Is Nothing Then Return
                                    timer.Stop()
                                    Try
                                        work(f)
                                    Catch ex As Exception
                                        failed = ex
-                                       f.DialogResult = DialogResult.Cancel
+                                       f.Dispose()
                                    End Try
                                End Sub
         timer.Start()
@@ -118,6 +118,7 @@ Public Class CatalogTests
             Session.Enter(screen, keyBox, key)
             Session.Enter(screen, nameBox, "Tên " & code)
             Session.Press(screen, "btnSave")
+            Assert.Equal(1, CInt(CType(screen, JS_Form).iStatus))
             screen = Session.Open(code)
             Dim findBar = Session.Find(Of JS_FindBar)(screen, "JS_FindBar1")
             If findBar.IsLockNoneFind Then
@@ -128,6 +129,186 @@ Public Class CatalogTests
             Dim grid = ListGrid(screen)
             Assert.Equal("Tên " & code, grid.GetRowCellValue(RowOf(grid, keyField, key), nameField))
         End Using
+    End Sub
+
+    ''' <summary>A workbook of one sheet: a header row and a row of values.</summary>
+    Private Shared Function Workbook(sheet As String, header As String(), values As String()) As String
+        Dim file = IO.Path.Combine(IO.Path.GetTempPath(), sheet & ".xlsx")
+        Dim row = Function(r As String()) "<row>" & String.Concat(r.Select(Function(v) "<c t=""inlineStr""><is><t>" & Security.SecurityElement.Escape(v) & "</t></is></c>")) & "</row>"
+        Dim ns = "http://schemas.openxmlformats.org/", rels = " xmlns=""" & ns & "package/2006/relationships""><Relationship Id=""rId1"" Type=""" & ns & "officeDocument/2006/relationships/"
+        Dim zips = Reflection.Assembly.Load("System.IO.Compression, Version=4.0.0.0, Culture=neutral, PublicKeyToken=b77a5c561934e089")
+        Dim zip As Object = Activator.CreateInstance(zips.GetType("System.IO.Compression.ZipArchive"), IO.File.Create(file), [Enum].ToObject(zips.GetType("System.IO.Compression.ZipArchiveMode"), 1))
+        For Each part In {({"[Content_Types].xml", "<Types xmlns=""" & ns & "package/2006/content-types""><Default Extension=""rels"" ContentType=""application/vnd.openxmlformats-package.relationships+xml""/><Default Extension=""xml"" ContentType=""application/xml""/><Override PartName=""/xl/workbook.xml"" ContentType=""application/vnd.openxmlformats-officedocument.spreadsheetml.sheet.main+xml""/><Override PartName=""/xl/worksheets/sheet1.xml"" ContentType=""application/vnd.openxmlformats-officedocument.spreadsheetml.worksheet+xml""/></Types>"}),
+                          ({"_rels/.rels", "<Relationships" & rels & "officeDocument"" Target=""xl/workbook.xml""/></Relationships>"}),
+                          ({"xl/workbook.xml", "<workbook xmlns=""" & ns & "spreadsheetml/2006/main"" xmlns:r=""" & ns & "officeDocument/2006/relationships""><sheets><sheet name=""" & sheet & """ sheetId=""1"" r:id=""rId1""/></sheets></workbook>"}),
+                          ({"xl/_rels/workbook.xml.rels", "<Relationships" & rels & "worksheet"" Target=""worksheets/sheet1.xml""/></Relationships>"}),
+                          ({"xl/worksheets/sheet1.xml", "<worksheet xmlns=""" & ns & "spreadsheetml/2006/main""><sheetData>" & row(header) & row(values) & "</sheetData></worksheet>"})}
+            Using w As New IO.StreamWriter(CType(zip.CreateEntry(part(0)).Open(), IO.Stream))
+                w.Write("<?xml version=""1.0"" encoding=""UTF-8""?>" & part(1))
+            End Using
+        Next
+        zip.Dispose()
+        Return file
+    End Function
+
+    ''' <summary>Picks the workbook in the import dialog that open shows, reads it, ticks its sheet and saves, as the user does.</summary>
+    Private Shared Sub Import(file As String, open As Action)
+        OnDialog(Of AP_ImportExcel)(Sub(f)
+                                        Session.Find(Of Control)(f, "txtFile").Text = file
+                                        Session.Find(Of JS_ActionBar)(f, "JS_ActionBar1").SaveEnable = True
+                                        Session.Press(f, "btnSave")
+                                        Session.Find(Of GridView)(f, "dgvSheet").SelectRow(0)
+                                        Session.Press(f, "btnSave")
+                                        If f.DialogResult = DialogResult.None Then f.DialogResult = DialogResult.Cancel
+                                    End Sub, open)
+    End Sub
+
+    <Theory>
+    <InlineData("CLA", "CL_tblAccountList", "AccountID", "AccountName1")>
+    <InlineData("CLB", "CL_tblBankAcno", "BankAcnoID", "BankName")>
+    <InlineData("CLC", "CL_tblCostList", "CostID", "CostName1")>
+    <InlineData("CLJ", "CL_tblJobList", "JobID", "JobName1")>
+    <InlineData("CLPR", "CL_tblPRTypeList", "PRTypeID", "PRTypeName1")>
+    <InlineData("CLR", "CL_tblProjectList", "ProjectID", "ProjectName1")>
+    <InlineData("CLT", "CL_tblTruckList", "TruckID", "TruckName1")>
+    <InlineData("CLN", "CL_tblNationList", "NationID", "NationName1")>
+    <InlineData("CLZ", "CL_tblZoneList", "ZoneID", "ZoneName1")>
+    <InlineData("CLP", "CL_tblProvinceList", "ProvinceID", "ProvinceName")>
+    <InlineData("CLOG", "CL_tblObjectGrp", "ObjGrpID", "ObjGrpName1")>
+    <InlineData("CLO", "CL_tblObjectList", "ObjectID", "ObjectName1")>
+    <InlineData("CLXMJ", "CL_tblPMStep", "StepID", "StepName1")>
+    <InlineData("CLXMS", "CL_tblPMStage", "StageID", "StageName1")>
+    <InlineData("CLXMV", "CL_tblPMVer", "VerID", "VerName1")>
+    <InlineData("CLMP", "CL_tblPMProgr", "ProgrID", "ProgrName1")>
+    <InlineData("CLS", "CL_tblStoreList", "StoreID", "StoreName1")>
+    <InlineData("CLL", "CL_tblLocalList", "LocalID", "LocalName1")>
+    <InlineData("CLIA", "CL_tblItemAbc", "AbcID", "AbcName1")>
+    <InlineData("CLIP", "CL_tblItemPlan", "ItemPlanID", "ItemPlanName1")>
+    <InlineData("CLIZ", "CL_tblItemSize", "SizeID", "SizeName1")>
+    <InlineData("CLIC", "CL_tblItemColor", "ColorID", "ColorName1")>
+    <InlineData("CLIU", "CL_tblItemUM", "UMID", "UMName1")>
+    <InlineData("CLID", "CL_tblItemSeries", "SeriesID", "SeriesName1")>
+    <InlineData("CLIG", "CL_tblItemGrp", "ItemGrpID", "ItemGrpName1")>
+    <InlineData("CLI", "CL_tblItemList", "ItemID", "ItemName1")>
+    <InlineData("CLIE", "CL_tblItemIEMode", "IEModeID", "IEModeName1")>
+    <InlineData("CLIL", "CL_tblItemLot", "LotID", "LotNo")>
+    <InlineData("CLHJ", "CL_tblJobTitle", "JobTitleID", "JobTitleName1")>
+    <InlineData("CLHH", "CL_tblHospitalList", "HospitalID", "HospitalName")>
+    <InlineData("CLG", "CL_tblSignal", "SignalID", "SignalName1")>
+    Public Sub Catalog_ImportsTheWorkbooksRowAndListsIt(code As String, table As String, keyField As String, nameField As String)
+        Dim key = "T9E" & code
+        Exec("DELETE FROM " & table & " WHERE " & keyField & " = '" & key & "'")
+        Dim screen = Session.Open(code)
+        Dim tool = Session.Find(Of JS_Button)(Session.Find(Of JS_FindBar)(screen, "JS_FindBar1"), "btnTool")
+        Import(Workbook(table.Replace("CL_tbl", "CL_tmp"), {keyField, nameField}, {key, "Nhập " & code}), Sub() tool.MenuStrip.Items("btnExcel").PerformClick())
+        Dim grid = ListGrid(screen)
+        Assert.Equal("Nhập " & code, grid.GetRowCellValue(RowOf(grid, keyField, key), nameField))
+    End Sub
+
+    <Fact>
+    Public Sub ItemSize_UpdatesTheTickedColumnFromTheWorkbook()
+        Exec("DELETE FROM CL_tblItemSize WHERE SizeID = 'T9EU'")
+        Exec("INSERT INTO CL_tblItemSize (SizeID, SizeName1) VALUES ('T9EU', 'Cỡ cũ')")
+        Dim screen = Session.Open("CLIZ")
+        Dim tool = Session.Find(Of JS_Button)(Session.Find(Of JS_FindBar)(screen, "JS_FindBar1"), "btnTool")
+        Dim update = Sub() OnDialog(Of Welvotro.AP.AP_frmExcelUpdate)(Sub(f)
+                                                                Dim columns = Session.Find(Of GridView)(f, "dgvColu")
+                                                                columns.SelectRow(RowOf(columns, "ColField", "SizeName1"))
+                                                                Session.Press(f, "btnEdit")
+                                                            End Sub, Sub() tool.MenuStrip.Items("btnUpdate").PerformClick())
+        Import(Workbook("CL_tmpItemSize", {"SizeID", "SizeName1"}, {"T9EU", "Cỡ mới"}), update)
+        Dim grid = ListGrid(screen)
+        Assert.Equal("Cỡ mới", grid.GetRowCellValue(RowOf(grid, "SizeID", "T9EU"), "SizeName1"))
+    End Sub
+
+    ''' <summary>Opens the object list on the object T9O0, picked in its list.</summary>
+    Private Shared Function ObjectScreen() As Form
+        Dim screen = Session.Open("CLO")
+        Dim grid = Session.Find(Of GridView)(screen, "dgvList")
+        grid.FocusedRowHandle = RowOf(grid, "ObjectID", "T9O0")
+        Dim tools = Session.Find(Of DevExpress.XtraEditors.GroupControl)(screen, "grbList")
+        tools.PerformCustomButtonClick(tools.CustomHeaderButtons.Cast(Of Object).First(Function(b) Not "Task".Equals(b.Properties.Tag)))
+        Return screen
+    End Function
+
+    <Theory>
+    <InlineData("btnObjAddr", "CL_tblObjectAddr", "txtName=Kho thử;txtAddr=1 Phố thử", "txtName")>
+    <InlineData("btnObjBank", "CL_tblObjectBank", "txtBankNo=0099;txtBankName=Ngân hàng thử", "txtBankName")>
+    <InlineData("btnObjSigner", "CL_tblObjectSigner", "txtSigner=Người ký thử;txtTitle=Giám đốc", "txtSigner")>
+    Public Sub ObjectList_ToolSavesTheObjectsRowAndItComesBack(button As String, table As String, boxes As String, shown As String)
+        Parents()
+        Exec("DELETE FROM " & table & " WHERE ObjectID = 'T9O0'")
+        Dim value = boxes.Split(";"c).Single(Function(b) b.StartsWith(shown & "=")).Split("="c)(1), found As String = Nothing
+        Dim screen = ObjectScreen()
+        OnDialog(Of JS_Form)(Sub(f)
+                                 Session.Press(f, "btnAdd")
+                                 For Each pair In boxes.Split(";"c)
+                                     Session.Enter(f, pair.Split("="c)(0), pair.Split("="c)(1))
+                                 Next
+                                 Session.Press(f, "btnSave")
+                                 Assert.Equal(1, CInt(f.iStatus))
+                                 f.DialogResult = DialogResult.Cancel
+                             End Sub, Sub() Session.Press(screen, button))
+        OnDialog(Of JS_Form)(Sub(f)
+                                 found = Session.Find(Of Control)(f, shown).Text
+                                 f.DialogResult = DialogResult.Cancel
+                             End Sub, Sub() Session.Press(ObjectScreen(), button))
+        Assert.Equal(value, found)
+    End Sub
+
+    <Theory>
+    <InlineData("btnExcelAddr", "CL_tmpObjectAddr", "Name", "CL_tblObjectAddr")>
+    <InlineData("btnExcelBank", "CL_tmpObjectBank", "BankName", "CL_tblObjectBank")>
+    <InlineData("btnExcelSign", "CL_tmpObjectSigner", "SNSigner", "CL_tblObjectSigner")>
+    Public Sub ObjectList_ImportsTheObjectsRowsFromTheWorkbook(button As String, sheet As String, column As String, table As String)
+        Parents()
+        Exec("DELETE FROM " & table & " WHERE ObjectID = 'T9O0'")
+        Dim screen = ObjectScreen()
+        Import(Workbook(sheet, {"ObjectID", column}, {"T9O0", "Nhập thử"}), Sub() Session.Press(screen, button))
+        Import(Workbook(sheet, {"ObjectID", column}, {"T9O0", "Nhập thử 2"}), Sub() Session.Press(screen, button))
+        Dim rows As New DataTable
+        With JS_SVR
+            .SqlCmdType = CommandType.Text
+            .SqlText = "SELECT " & column & " FROM " & table & " WHERE ObjectID = 'T9O0' ORDER BY " & column
+            .SqlParaClear()
+            rows = .ReturnDataTable()
+        End With
+        Assert.Equal({"Nhập thử", "Nhập thử 2"}, rows.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))))
+    End Sub
+
+    <Fact>
+    Public Sub DeliveryAddress_SavedFromAPsPickerIsPickedOnReopen()
+        Exec("DELETE FROM CL_tblDevAddr WHERE Name = 'Kho giao thử'")
+        Dim allow = Function()
+                        Dim order As New JS_MenuAllow With {.MenuID = "PO", .UserID = JS_LoginID, .BranchID = JS_BranchID}
+                        order.AllowGet()
+                        Return order
+                    End Function
+        OnDialog(Of CL_frmDevAddr)(Sub(f)
+                                       Session.Press(f, "btnAdd")
+                                       Session.Enter(f, "txtName", "Kho giao thử")
+                                       Session.Enter(f, "txtAddr", "2 Phố thử")
+                                       Session.Press(f, "btnSave")
+                                       Assert.Equal(1, CInt(f.iStatus))
+                                       f.DialogResult = DialogResult.Cancel
+                                   End Sub, Sub() Welvotro.AP.Func.AP_DevAddr(allow(), True))
+        Dim picked As DataRow = Nothing
+        OnDialog(Of CL_frmDevAddr)(Sub(f)
+                                       Dim grid = Session.Find(Of GridView)(f, "dgvView")
+                                       grid.FocusedRowHandle = RowOf(grid, "Name", "Kho giao thử")
+                                       Session.Press(f, "btnOK")
+                                   End Sub, Sub() picked = Welvotro.AP.Func.AP_DevAddr(allow(), True))
+        Assert.Equal("2 Phố thử", picked("Addr"))
+    End Sub
+
+    <Fact>
+    Public Sub ItemProperties_ImportsTheWorkbooksValues()
+        Exec("DELETE FROM CL_tblItemProV WHERE ProperID = 'L1' AND ValueID = 'T9EV'")
+        Dim screen = Session.Open("CLIPR")
+        Import(Workbook("CL_tmpItemProV", {"ProperID", "ValueID", "ValueName1"}, {"L1", "T9EV", "Giá trị nhập"}),
+               Sub() Session.Find(Of JS_Button)(screen, "btnAdd").MenuStrip.Items("mnuImp").PerformClick())
+        Dim values = Session.Find(Of GridView)(screen, "dgvDetail")
+        Assert.Equal("Giá trị nhập", values.GetRowCellValue(RowOf(values, "ValueID", "T9EV"), "ValueName1"))
     End Sub
 
     ''' <summary>Deletes the nation under the grid's cursor; a nation that a zone uses stays.</summary>
@@ -173,6 +354,18 @@ Public Class CatalogTests
         Dim grid = Session.Find(Of GridView)(screen, "dgvList")
         Assert.True(RowOf(grid, "ZoneID", "T9Z") >= 0)
         Assert.Equal(-1, RowOf(grid, "ZoneID", "T8X"))
+    End Sub
+
+    <Fact>
+    Public Sub ObjectList_FindsTheObjectsAgainWithARowPicked()
+        Parents()
+        Dim screen = Session.Open("CLO")
+        Dim findBar = Session.Find(Of JS_FindBar)(screen, "JS_FindBar1")
+        Session.Press(findBar, "btnFind")
+        Dim grid = Session.Find(Of GridView)(screen, "dgvList")
+        grid.SelectRow(RowOf(grid, "ObjectID", "T9O0"))
+        Session.Press(findBar, "btnFind")
+        Assert.True(RowOf(grid, "ObjectID", "T9O0") >= 0)
     End Sub
 
     <Fact>
@@ -240,6 +433,28 @@ Public Class CatalogTests
         Assert.Single(JS_dtUnit.Select("UMID = 'T9U'"))
     End Sub
 
+    <Theory>
+    <InlineData("CL_cmbNationList", "T9N")>
+    <InlineData("CL_cmbZoneList", "T9Z")>
+    <InlineData("CL_cmbProvinceList", "T9P")>
+    <InlineData("CL_cmbPMStage", "T9S")>
+    <InlineData("CL_cmbItemUM", "T9U")>
+    <InlineData("CL_cmbAccountList", "T91")>
+    <InlineData("CL_cmbVatList", "T9V1")>
+    <InlineData("CL_cmbItemGrp", "A9G0")>
+    <InlineData("CL_cmbItemList", "T9I0")>
+    <InlineData("CL_cmbObjectList", "T9O0")>
+    <InlineData("CL_cmbPaymentList", "T9M0")>
+    <InlineData("CL_cmbForgList", "T9F0")>
+    Public Sub Combo_ListsTheRowsItsCatalogHolds(type As String, key As String)
+        Parents()
+        JS_dtStore = Nothing : JS_dtAcct = Nothing : JS_dtUnit = Nothing : JS_dtVat = Nothing : JS_dtOrgl = Nothing
+        Dim combo As New JS_Combo, picker As Object = Activator.CreateInstance(GetType(CL_cmbZoneList).Assembly.GetType("Welvotro.CL." & type))
+        picker.Combo = combo
+        picker.DataLoad()
+        Assert.Single(CType(combo.DataSource, DataTable).Select(combo.ComboID & " = '" & key & "'"))
+    End Sub
+
     <Fact>
     Public Sub ItemIEModePicker_TakesTheCallersFilterOnAliasI()
         Exec("DELETE FROM CL_tblItemIEMode WHERE IEModeID = 'T9E'")
@@ -248,6 +463,31 @@ Public Class CatalogTests
         Call New CL_cmbItemIEMode With {.Combo = combo, .Where = " WHERE ((I.IsLocked=0) AND (I.iIEMode=2) AND (I.TransID='IE'))"}.DataLoad()
         combo.EditValue = "T9E"
         Assert.Equal("Xuất thử", combo.GetColumnValue("IEModeName1"))
+    End Sub
+
+    <Fact>
+    Public Sub AutoCodeRule_SavesTheRuleWithItsPartsAndTheyComeBackOnReopen()
+        Exec("DELETE FROM CL_tblAutoDetail WHERE AutoID = 'T9W'")
+        Exec("DELETE FROM CL_tblAuto WHERE AutoID = 'T9W'")
+        Dim screen = Session.Open("CLW1")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "txtAutoID", "T9W")
+        Session.Enter(screen, "txtAutoName1", "Quy tắc thử")
+        Session.Enter(screen, "nudiGroup", 2)
+        Session.Enter(screen, "nudiChar", 6)
+        Session.Press(screen, "btnDetail")
+        Dim parts = Session.Find(Of GridView)(screen, "dgvViewDetail")
+        parts.SetRowCellValue(0, "AutoText", "VT")
+        parts.SetRowCellValue(1, "AutoType", 3)
+        Session.Press(screen, "btnSave")
+        screen = Session.Open("CLW1")
+        Dim rules = Session.Find(Of GridView)(screen, "dgvViewList")
+        rules.FocusedRowHandle = RowOf(rules, "AutoID", "T9W")
+        Application.DoEvents()
+        parts = Session.Find(Of GridView)(screen, "dgvViewDetail")
+        Assert.Equal(2, parts.RowCount)
+        Assert.Equal("VT", parts.GetRowCellValue(0, "AutoText"))
+        Assert.Equal(3, CInt(parts.GetRowCellValue(1, "AutoType")))
     End Sub
 
 End Class

@@ -196,6 +196,25 @@ Public Class LibsTests
         zip.Dispose()
     End Sub
 
+    <Fact>
+    Public Sub ReportPreview_DataSheetWritesTheSavedAccountIntoAnExcelSheet()
+        Dim accounts As New Welvotro.CL.CL_clsAccountList With {.iSave = 2}
+        accounts.ListLoad(" WHERE (AccountID='T9994')")
+        If accounts.ListData.Rows.Count > 0 Then accounts.ListDel()
+        Dim row = accounts.ListAdd()
+        row("AccountID") = "T9994" : row("AccountName1") = "Tiền sheet thử" : row("iAccount") = 1
+        Assert.True(accounts.ListSave())
+        Dim folder = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "Excel")).FullName
+        Dim before = IO.Directory.GetFiles(folder)
+        Session.Press(Session.Open("CLA"), "btnPrint")
+        Application.DoEvents()
+        Dim bar = CType(Session.Find(Of FastReport.Preview.PreviewControl)(Application.OpenForms.OfType(Of Welvotro.FR.FR_frmMaster).Last(), "prcFastReport").ToolBar, ToolStrip)
+        Using Session.Answer(DialogResult.OK)
+            bar.Items.OfType(Of ToolStripDropDownItem).SelectMany(Function(i) i.DropDownItems.Cast(Of ToolStripItem)).Single(Function(i) i.Text = "Data Sheet (Excel)").PerformClick()
+        End Using
+        Assert.Contains(IO.Directory.GetFiles(folder).Except(before).Select(AddressOf SheetText), Function(s) s.Contains(">T9994<") AndAlso s.Contains(">Tiền sheet thử<"))
+    End Sub
+
     ' Add, Edit, Delete, Undo, Save, Close of the screen's action bar: enabled or not.
     Private Shared Function Buttons(screen As Form) As Boolean()
         Return {"btnAdd", "btnEdit", "btnDel", "btnUndo", "btnSave", "btnClose"}.Select(Function(b) Session.Find(Of Control)(screen, b).Enabled).ToArray()
@@ -212,6 +231,16 @@ Public Class LibsTests
                                End Sub
         timer.Start()
         Return timer
+    End Function
+
+    ' The first sheet of an .xlsx (late-bound: the tests reference no zip assembly).
+    Private Shared Function SheetText(file As String) As String
+        Dim zip As Object = Reflection.Assembly.Load("System.IO.Compression.FileSystem, Version=4.0.0.0, Culture=neutral, PublicKeyToken=b77a5c561934e089").GetType("System.IO.Compression.ZipFile").GetMethod("OpenRead").Invoke(Nothing, {file})
+        Try
+            Return New IO.StreamReader(CType(zip.GetEntry("xl/worksheets/sheet1.xml").Open(), IO.Stream)).ReadToEnd()
+        Finally
+            zip.Dispose()
+        End Try
     End Function
 
     Private Shared Function RowOf(view As GridView, field As String, value As Object) As Integer

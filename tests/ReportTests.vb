@@ -50,6 +50,33 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub AccountList_EmailFromThePreviewAttachesTheReportAsPdf()
+        Dim attached As String = Nothing, subject As String = Nothing
+        SaveAccount("T9993", "Tiền xuất thử")
+        Session.Press(Session.Open("CLA"), "btnPrint")
+        Using WhenShown(Of Welvotro.AP.AP_frmEmail)(Sub(mail)
+                                                        attached = mail.File
+                                                        subject = Session.Find(Of Control)(mail, "txtSubject").Text
+                                                        mail.Close()
+                                                    End Sub)
+            PressTool(Shown(Of FR_frmMaster)(), "mnuEmail")
+        End Using
+        Assert.Equal("DANH MỤC TÀI KHOẢN", subject)
+        Assert.Contains("(T9993 ", IO.File.ReadAllText(attached))
+    End Sub
+
+    <Fact>
+    Public Sub AccountList_ZaloCopiesTheReportPdfToTheClipboard()
+        SaveAccount("T9993", "Tiền xuất thử")
+        Session.Press(Session.Open("CLA"), "btnPrint")
+        Clipboard.Clear()
+        Using Session.Answer(DialogResult.OK)
+            PressTool(Shown(Of FR_frmMaster)(), "mnuZalo")
+        End Using
+        Assert.Contains("(T9993 ", IO.File.ReadAllText(Clipboard.GetFileDropList().Cast(Of String).Single()))
+    End Sub
+
+    <Fact>
     Public Sub AccountList_UserPrinterSavedFromThePreviewComesBackOnReopen()
         Dim printer = "Printer " & Now.Ticks Mod 100000000, saved As Object = Nothing
         SaveAccount("T9992", "Tiền in thử")
@@ -90,26 +117,101 @@ Public Class ReportTests
     End Sub
 
     <Fact>
-    Public Sub EmployeeList_ContractPrintFillsTheWordTemplateWithTheSavedEmployee()
-        Session.Open("ADLG") ' a main window: HRE, whose print this is, stops before its list (part-requests)
-        Dim employees As New Welvotro.HR.HR_clsEmpList With {.iSave = 2}
+    Public Sub PivotList_UploadedPivotIsListedOnReopenAndOpensRefilledWithNewRows()
+        Dim folder = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "fr-ftp-" & Guid.NewGuid().ToString("N"))).FullName
+        Dim ftp = Process.Start(New ProcessStartInfo("mono", String.Format("""{0}"" 2121 welvotro welvotro ""{1}""", IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "FtpService.exe"), folder)) With {
+            .UseShellExecute = False, .RedirectStandardOutput = True})
+        Try
+            ftp.StandardOutput.ReadLine()
+            Session.Open("ADLG")
+            ' No report screen sets IsUseFtp yet: this is PivotShow's branch for one that does.
+            Dim first = LogAction("V"), second As String = Nothing, listed As String = Nothing, pivot As New FR_clsPivot With {.IsUseFtp = True, .MenuID = "FRPT", .PivotTitle = "ADB",
+                .PivotStr = "SELECT a.EntryID, a.Action FROM YY_tblAction a WHERE a.MenuID = 'ADB'", .PivotFile = IO.Path.Combine(folder, "FrPivot.xlsx")}
+            Using WhenShown(Of FR_frmPivotList)(Sub(list)
+                                                    Session.Press(list, "btnAdd")
+                                                    Using ChooseFile(pivot.PivotFile)
+                                                        Session.Press(list, "btnSave")
+                                                    End Using
+                                                    list.Close()
+                                                End Sub)
+                FR_MenuFR.PivotShow(pivot)
+            End Using
+            Using WhenShown(Of FR_frmPivotList)(Sub(list)
+                                                    Dim grid = Session.Find(Of DevExpress.XtraGrid.Views.Grid.GridView)(list, "dgvList")
+                                                    listed = CStr(grid.GetRowCellValue(0, "Name"))
+                                                    second = LogAction("V")
+                                                    grid.SelectRow(0)
+                                                    Using ChooseFolder(folder)
+                                                        Session.Press(list, "btnEdit")
+                                                    End Using
+                                                    list.Close()
+                                                End Sub)
+                FR_MenuFR.PivotShow(pivot)
+            End Using
+            Assert.Equal("FrPivot.xlsx", listed)
+            Assert.Contains(first, SheetText(pivot.PivotFile))
+            Assert.Contains(second, SheetText(IO.Path.Combine(IO.Path.GetTempPath(), "FrPivot.xlsx")))
+        Finally
+            ftp.Kill()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub EmployeeList_ContractPrintFillsTheWordTemplateWithTheEmployeeSavedThere()
+        Dim employees As New Welvotro.HR.HR_clsEmpList
         employees.ListLoad(" WHERE (E.EmpID='TWORD1')")
         If employees.ListCount() > 0 Then employees.ListDel()
-        employees.ListLoad(" WHERE (E.EmpID='TWORD1')")
-        Dim row = employees.ListAdd()
-        row("EmpID") = "TWORD1" : row("EmpName") = "Nguyễn Văn Thử"
-        Assert.True(employees.ListSave())
+        Dim province As New Welvotro.CL.CL_clsProvinceList With {.iSave = 2}, academic As New Welvotro.CL.CL_clsAcademic With {.iSave = 2}
+        province.ListLoad(" WHERE (ProvinceID='TWORD')")
+        If province.ListCount() = 0 Then province.ListAdd()("ProvinceID") = "TWORD" : province.ListSave()
+        academic.ListLoad(" WHERE (AcademicID='TWORD')")
+        If academic.ListCount() = 0 Then academic.ListAdd()("AcademicID") = "TWORD" : academic.ListSave()
+        Dim screen = Session.Open("HRE")
+        Session.Press(screen, "btnAdd")
+        Dim values = {"txtEmpID", "TWORD1", "txtEmpName", "Nguyễn Văn Thử", "cmbBirthPlaceID", "TWORD", "txtPermanentAddr", "1 Đường Thử", "cmbSexID", "M", "cmbAcademicID", "TWORD"}
+        For i = 0 To values.Length - 1 Step 2
+            Session.Enter(screen, values(i), values(i + 1))
+        Next
+        Session.Press(screen, "btnSave")
         Using WhenShown(Of Welvotro.HR.HR_prtEmpList)(Sub(choice)
                                                           Dim radio = Session.Find(Of Control)(choice, "JS_RadioGroup1")
                                                           radio.GetType().GetProperty("EditValue").SetValue(radio, "HRE3")
                                                           Session.Press(choice, "btnPrint")
                                                       End Sub)
-            employees.ListPrint()
+            Session.Press(screen, "btnPrint")
         End Using
-        Dim text = Session.Find(Of Control)(Shown(Of FR_frmWordPrint)(), "RichEditControl1").Text
+        Dim word = Shown(Of FR_frmWordPrint)(), fields As DataTable = Nothing
+        Dim text = Session.Find(Of Control)(word, "RichEditControl1").Text
         Assert.Contains("Người lao động: Nguyễn Văn Thử (mã TWORD1)", text)
         Assert.Contains(String.Format("Ngày {0:dd} tháng {0:MM} năm {0:yyyy}", Today), text)
         Assert.DoesNotContain("[", text)
+        Using WhenShown(Of Welvotro.AP.AP_frmShowData)(Sub(list)
+                                                           fields = CType(list.Data, DataTable)
+                                                           list.Close()
+                                                       End Sub)
+            Session.Press(word, "btnField")
+        End Using
+        Assert.Contains(fields.Rows.Cast(Of DataRow), Function(r) CStr(r("FieldName")) = "[PermanentAddr]" AndAlso CStr(r("FieldValue")) = "1 Đường Thử")
+    End Sub
+
+    <Fact>
+    Public Sub AccountList_PrintButtonPrintsTheReportAndLogsIt()
+        Dim file = IO.Path.Combine(IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "fr-exports")).FullName, "CLA-print.pdf")
+        IO.File.Delete(file)
+        SaveAccount("T9993", "Tiền xuất thử")
+        Session.Press(Session.Open("CLA"), "btnPrint")
+        Dim since = Now.AddSeconds(-1)
+        Using ChooseFile(file)
+            PressTool(Shown(Of FR_frmMaster)(), "btnPrint")
+        End Using
+        Assert.Contains("(T9993 ", IO.File.ReadAllText(file))
+        With JS_SVR
+            .SqlCmdType = CommandType.Text
+            .SqlText = "SELECT Notes FROM YY_tblAction WHERE MenuID = 'CLA' AND CreatedDate >= @Since"
+            .SqlParaClear()
+            .SqlParaAdd("@Since", since)
+            Assert.Contains(.ReturnDataTable.Rows.Cast(Of DataRow), Function(r) CStr(r("Notes")).StartsWith("In ra máy in: CLA"))
+        End With
     End Sub
 
     <Fact>
@@ -147,6 +249,36 @@ Public Class ReportTests
         Next
     End Sub
 
+    <Fact>
+    Public Sub Report_WithoutThePrintRightIsPreviewedButNotPrintedExportedOrSent()
+        SaveAccount("T9992", "Tiền in thử")
+        Session.Open("CLA")
+        FR_MenuFR.ReportShow(New JS_ParaFR With {.ReportID = "CLA", .MenuID = "CLA", .CanPrt = False}) ' as the report screens pass MenuAllow.IsPrt
+        Dim preview = Shown(Of FR_frmMaster)()
+        Assert.Contains("Tiền in thử", PreviewText(preview))
+        Dim bar = CType(Session.Find(Of FastReport.Preview.PreviewControl)(preview, "prcFastReport").ToolBar, ToolStrip)
+        Assert.All({"btnPrint", "btnSave", "mnuEmail", "mnuZalo"}, Sub(item) Assert.False(bar.Items(item).Enabled, item))
+    End Sub
+
+    <Fact>
+    Public Sub Signers_AreDeclaredOnlyByAnAdministrator()
+        Dim opened = False
+        Session.UserAdd("TFRS1", "pw-tfrs1", False)
+        Session.Press(Session.Open("CLA"), "btnPrint")
+        Try
+            Assert.True(frmLogin.LogIn("TFRS1", "pw-tfrs1"))
+            Using WhenShown(Of FR_frmFastReportSign)(Sub(sign)
+                                                         opened = True
+                                                         sign.Close()
+                                                     End Sub)
+                PressTool(Shown(Of FR_frmMaster)(), "Người ký chứng từ")
+            End Using
+        Finally
+            frmLogin.LogIn("ADMIN", "admin123")
+        End Try
+        Assert.False(opened)
+    End Sub
+
     Private Shared Sub SaveAccount(id As String, name As String)
         Dim accounts As New Welvotro.CL.CL_clsAccountList With {.iSave = 2}
         accounts.ListLoad(" WHERE (AccountID='" & id & "')")
@@ -166,7 +298,7 @@ Public Class ReportTests
     ''' stays open two seconds after is thrown away, so that the test fails instead of waiting.</summary>
     Private Shared Function WhenShown(Of T As Form)(act As Action(Of T)) As IDisposable
         Dim timer As New Timer With {.Interval = 100}
-        Dim acted As T = Nothing, ticks = 0
+        Dim acted As T = Nothing, ticks = 0, open = Application.OpenForms.Cast(Of Form).ToList()
         AddHandler timer.Tick, Sub()
                                    If acted IsNot Nothing Then
                                        ticks += 1
@@ -175,7 +307,7 @@ Public Class ReportTests
                                        If Not acted.IsDisposed AndAlso acted.Visible Then acted.Dispose()
                                        Return
                                    End If
-                                   acted = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(f) f.Modal)
+                                   acted = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(f) f.Modal AndAlso Not open.Contains(f))
                                    If acted IsNot Nothing Then act(acted)
                                End Sub
         timer.Start()
@@ -187,6 +319,14 @@ Public Class ReportTests
         Return WhenShown(Of Form)(Sub(dialog)
                                       dialog.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown AndAlso c.GetType() Is GetType(ComboBox)).Text = file
                                       dialog.Controls.OfType(Of Button).First(Function(b) b.Text = "Open" OrElse b.Text = "Save").PerformClick()
+                                  End Sub)
+    End Function
+
+    ''' <summary>Answers a folder dialog with this folder, as a user picking it and pressing OK (Mono's dialog form keeps its FolderBrowserDialog as owner).</summary>
+    Private Shared Function ChooseFolder(folder As String) As IDisposable
+        Return WhenShown(Of Form)(Sub(dialog)
+                                      CType(dialog.GetType().GetField("owner", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(dialog), FolderBrowserDialog).SelectedPath = folder
+                                      dialog.Controls.OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick()
                                   End Sub)
     End Function
 

@@ -275,7 +275,8 @@ Public Class JS_Combo
             End If
         End Set
     End Property
-    Private IsWriting As Boolean
+    ''' <summary>One guard for every bound combo, memo and search box: a box that a write pushes meanwhile takes the row's value and writes nothing back.</summary>
+    Friend Shared IsWriting As Boolean
     Public Delegate Sub OnAftRefresh()
     Public Delegate Sub OnDataAdd()
     Public Delegate Sub OnDataFind()

@@ -407,16 +407,15 @@ Public Class JS_MemoText
             MyBase.Text = value
             ' With exactly one binding the value is written to the source at once. With none,
             ' or with several, nothing is written here.
-            If Me.DataBindings.Count = 1 AndAlso Not IsWriting Then
-                IsWriting = True
+            If Me.DataBindings.Count = 1 AndAlso Not JS_Combo.IsWriting Then
+                JS_Combo.IsWriting = True
                 Try
                     Me.DataBindings(0).WriteValue()
                 Finally
-                    IsWriting = False
+                    JS_Combo.IsWriting = False
                 End Try
             End If
         End Set
     End Property
-    Private IsWriting As Boolean
 
 End Class

@@ -143,17 +143,16 @@ Public Class JS_Search
             End If
             ' With a single binding the value is written to the bound source at once, not on
             ' validation.
-            If Me.DataBindings.Count = 1 AndAlso Not IsWriting Then
-                IsWriting = True
+            If Me.DataBindings.Count = 1 AndAlso Not JS_Combo.IsWriting Then
+                JS_Combo.IsWriting = True
                 Try
                     Me.DataBindings(0).WriteValue()
                 Finally
-                    IsWriting = False
+                    JS_Combo.IsWriting = False
                 End Try
             End If
         End Set
     End Property
-    Private IsWriting As Boolean
     Public Property IsCanEdit As Boolean = False
     Public Property IsMenuHide As Boolean = False
     Public Event DataAdd As OnDataAdd

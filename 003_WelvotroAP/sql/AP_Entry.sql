@@ -24,19 +24,31 @@ CREATE TABLE AP_tblApprovedLog (
 
 DELIMITER //
 
--- The document's number, date, memo, approval and closing status, creator (no map row for TransID: no row).
+-- The document's number, date, memo, approval and closing status, creator (no map row for TransID: no row), and UserID's part in
+-- its approval (AP_frmApproval): IsMnger (manages the creator), iUserLevel (level in AD_tblApproval), iUserApp (0 no approver,
+-- 1 may approve, 2 has approved), ProgrPer (how far the document is carried out: not tracked, 0).
 CREATE PROCEDURE AP_spEntryBar_Get(IN TransID VARCHAR(10), IN UserID VARCHAR(20), IN MRowID VARCHAR(20))
 BEGIN
     DECLARE t VARCHAR(64); DECLARE k VARCHAR(64); DECLARE d VARCHAR(64);
     SELECT m.TblName, m.IDName, m.DateName INTO t, k, d FROM AP_tblEntryMap m WHERE m.TransID = TransID;
     IF t IS NULL THEN
         SELECT '' AS MRowID, '' AS DocumentID, NULL AS DocumentDate, '' AS Memo1, 0 AS iApp, 0 AS iClosed, '' AS CreatorID,
-               NULL AS CreatedDate FROM DUAL WHERE 1 = 0;
+               NULL AS CreatedDate, 0 AS IsMnger, 0 AS iUserLevel, 0 AS iUserApp, 0 AS ProgrPer FROM DUAL WHERE 1 = 0;
     ELSE
-        SET @AP_sql = CONCAT('SELECT e.MRowID, e.`', k, '` AS DocumentID, e.`', d, '` AS DocumentDate, e.Memo1, e.iApp, e.iClosed, ',
-                             'e.CreatorID, e.CreatedDate FROM `', t, '` e WHERE e.MRowID = ?');
+        DROP TEMPORARY TABLE IF EXISTS AP_tmpEntryBar;
+        SET @AP_sql = CONCAT('CREATE TEMPORARY TABLE AP_tmpEntryBar AS SELECT e.MRowID, e.`', k, '` AS DocumentID, e.`', d, '` AS DocumentDate, ',
+                             'e.Memo1, e.iApp, e.iClosed, e.CreatorID, e.CreatedDate FROM `', t, '` e WHERE e.MRowID = ?');
         SET @AP_m = MRowID;
         PREPARE AP_stmt FROM @AP_sql; EXECUTE AP_stmt USING @AP_m; DEALLOCATE PREPARE AP_stmt;
+        SELECT b.*, EXISTS (SELECT 1 FROM AD_tblUserMng g WHERE g.MngerID = UserID AND g.UserID = b.CreatorID) AS IsMnger,
+               IFNULL(a.iLevel, 0) AS iUserLevel,
+               CASE WHEN a.iLevel IS NULL THEN 0
+                    WHEN (SELECT l.iApp FROM AP_tblApprovedLog l WHERE l.MRowID = b.MRowID AND l.CreatorID = UserID ORDER BY l.iRowID DESC LIMIT 1) = 1 THEN 2
+                    ELSE 1 END AS iUserApp,
+               0 AS ProgrPer
+          FROM AP_tmpEntryBar b
+          LEFT JOIN (SELECT MAX(p.iLevel) AS iLevel FROM AD_tblApproval p WHERE p.TransID = TransID AND p.UserID = UserID) a ON a.iLevel IS NOT NULL;
+        DROP TEMPORARY TABLE AP_tmpEntryBar;
     END IF;
 END //
 
@@ -97,17 +109,26 @@ BEGIN
      WHERE a.MRowID = MRowID ORDER BY a.iRowID;
 END //
 
--- An approval step (iAppSave) on the document: logged, and the document's iApp takes it.
+-- An approval step (iAppSave 1 approve, 0 withdraw, -1 reject) on the document, logged; the document's iApp (1 pending, 2 in
+-- approval, 3 approved) follows: approved once an approver of the top level of AD_tblApproval has approved, pending on a
+-- rejection or when no approval stands.
 CREATE PROCEDURE AP_spApprovedLog_Save(IN TransID VARCHAR(10), IN MRowID VARCHAR(20), IN BranchID VARCHAR(10), IN iAppSave TINYINT,
     IN TaskText VARCHAR(500), IN AssignTo VARCHAR(20), IN CreatorID VARCHAR(20))
 BEGIN
     DECLARE t VARCHAR(64);
+    DECLARE topLevel, doneLevel INT;
     INSERT INTO AP_tblApprovedLog (TransID, MRowID, BranchID, iApp, TaskText, AssignTo, CreatorID)
     VALUES (IFNULL(TransID, ''), MRowID, IFNULL(BranchID, ''), IFNULL(iAppSave, 0), IFNULL(TaskText, ''), IFNULL(AssignTo, ''), IFNULL(CreatorID, ''));
+    SELECT MAX(p.iLevel) INTO topLevel FROM AD_tblApproval p WHERE p.TransID = TransID;
+    SELECT MAX(IFNULL((SELECT MAX(p.iLevel) FROM AD_tblApproval p WHERE p.TransID = TransID AND p.UserID = l.CreatorID), 0)) INTO doneLevel
+      FROM AP_tblApprovedLog l
+     WHERE l.MRowID = MRowID AND l.iApp = 1
+       AND l.iRowID = (SELECT MAX(z.iRowID) FROM AP_tblApprovedLog z WHERE z.MRowID = l.MRowID AND z.CreatorID = l.CreatorID);
     SELECT m.TblName INTO t FROM AP_tblEntryMap m WHERE m.TransID = TransID;
     IF t IS NOT NULL THEN
         SET @AP_sql = CONCAT('UPDATE `', t, '` e SET e.iApp = ? WHERE e.MRowID = ?');
-        SET @AP_a = IFNULL(iAppSave, 0), @AP_m = MRowID;
+        SET @AP_a = CASE WHEN IFNULL(iAppSave, 0) < 0 OR doneLevel IS NULL THEN 1 WHEN doneLevel >= IFNULL(topLevel, 0) THEN 3 ELSE 2 END,
+            @AP_m = MRowID;
         PREPARE AP_stmt FROM @AP_sql; EXECUTE AP_stmt USING @AP_a, @AP_m; DEALLOCATE PREPARE AP_stmt;
     END IF;
 END //

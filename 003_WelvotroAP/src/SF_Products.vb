@@ -292,10 +292,10 @@ FINISH:
         Dim R_Str As String = "{"
         result = Replace(result, I_Str, R_Str)
 
-        ' This depends on Formatting.Indented putting a CrLf between the last row's closing brace
+        ' This depends on Formatting.Indented putting a line break between the last row's closing brace
         ' and the closing bracket. The extra brace closes the object opened above, and the result
         ' is then wrapped as {"products":[...]}.
-        I_Str = "}" + vbCrLf + "]"
+        I_Str = "}" + Environment.NewLine + "]"
         R_Str = "}}]"
         result = Replace(result, I_Str, R_Str)
         result = "{""products"":" + result + "}"

@@ -7,6 +7,7 @@ Imports DevExpress.Data.Filtering
 
 ''' <summary>
 ''' Picks the customer's open sales orders and their lines for a delivery. The checked lines are saved under SessionID; the caller loads them.
+''' SM_frmDeliveryGIS, SM_frmReturnGSO, SM_frmReturnGSI and SM_frmReturnGIR are this screen over other documents (TransFrom, TransTo).
 ''' </summary>
 Public Class SM_frmDeliveryGSO
     Inherits Welvotro.Libs.JS_Form
@@ -15,11 +16,17 @@ Public Class SM_frmDeliveryGSO
     Public Property OrglID As String = ""
     Public Property SODate As Date = Today
     Private Property List As New SM_clsDeliveryGet
+    ''' <summary>The documents picked from and the voucher they go to: the grids' layouts, the find bar and the row fields follow them.</summary>
+    Protected TransFrom As String = "SO", TransTo As String = "SI"
+    ''' <summary>The find bar's filter before the customer's; the column that SODate (the calling document's date) limits.</summary>
+    Protected ExceptText As String = " ((S.iApp>=3) AND (S.iClosed=0) AND (S.IsParent=0)", DateField As String = "OrderDate"
+    ''' <summary>Whether the find bar keeps to OrglID.</summary>
+    Protected IsOrglFind As Boolean = True
 
     Private Sub Grid()
         dgcList.Dock = DockStyle.Fill
         With New JS_GridLayout
-            .GridID = "SO"
+            .GridID = TransFrom
             .GridView = dgvList
             .Layout()
         End With
@@ -35,7 +42,7 @@ Public Class SM_frmDeliveryGSO
 
         dgcItem.Dock = DockStyle.Fill
         With New JS_BandLayout
-            .GridID = "SO2SI"
+            .GridID = TransFrom & "2" & TransTo
             .BandGrid = dgbItem
             .Layout()
         End With
@@ -60,10 +67,10 @@ Public Class SM_frmDeliveryGSO
         With JS_FindBar1
             .IsLockNoneFind = False
             .FindDefaultAdd(FindDef)
-            .FindDefaultAdd(FindOrgl)
-            .Except = " ((S.iApp>=3) AND (S.iClosed=0) AND (S.IsParent=0)"
+            If IsOrglFind Then .FindDefaultAdd(FindOrgl)
+            .Except = ExceptText
             .Except &= " AND (S.ObjectID='" & Replace(ObjectID, "'", "''") & "'))"
-            .FindLoad("SO")
+            .FindLoad(TransFrom)
             .Find()
         End With
     End Sub
@@ -71,7 +78,7 @@ Public Class SM_frmDeliveryGSO
         List.ListLoad(where)
         dgcList.DataSource = List.ListBind
         ' Documents dated after the calling document are loaded but hidden.
-        dgvList.ActiveFilterCriteria = CriteriaOperator.Parse("[OrderDate] <= ?", SODate)
+        dgvList.ActiveFilterCriteria = CriteriaOperator.Parse("[" & DateField & "] <= ?", SODate)
     End Sub
     Private Sub TabPage(iTab As Byte)
         Select Case iTab
@@ -93,7 +100,7 @@ Public Class SM_frmDeliveryGSO
         Dim oSelected As New CZ_clsSelectedList
         With oSelected
             .SessionID = SessionID
-            .MenuID = "SO"
+            .MenuID = TransFrom
             .DataDel()
         End With
         For n As Integer = 0 To dgvList.GetSelectedRows.Count - 1
@@ -109,10 +116,10 @@ Public Class SM_frmDeliveryGSO
         oItem.DataDel()
         For Each row As DataRow In dgbItem.CheckSelection.SelectedRows
             With oItem.DataAdd
-                .Item("mRowID") = row("SOMRowID")
-                .Item("dRowID") = row("SODRowID")
+                .Item("mRowID") = row(TransFrom & "MRowID")
+                .Item("dRowID") = row(TransFrom & "DRowID")
             End With
-            MenuAllow.EntryID = row("SOID")
+            MenuAllow.EntryID = row(TransFrom & "ID")
         Next
         Return oItem.DataSave
     End Function
@@ -141,8 +148,8 @@ Public Class SM_frmDeliveryGSO
     End Sub
 
     Private Sub Me_Load(sender As Object, e As EventArgs) Handles Me.Load
-        List.TransID1 = "SO"
-        List.TransID2 = "SI"
+        List.TransID1 = TransFrom
+        List.TransID2 = TransTo
         ShowFull()
         Grid()
         FindBarLoad()

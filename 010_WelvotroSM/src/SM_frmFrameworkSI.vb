@@ -22,7 +22,12 @@ Public Class SM_frmFrameworkSI
             .OptionsCustomization.AllowSort = False
             .OptionsSelection.ShowCheckBoxSelectorInColumnHeader = DevExpress.Utils.DefaultBoolean.False
             .OptionsSelection.MultiSelectMode = DevExpress.XtraGrid.Views.Grid.GridMultiSelectMode.CellSelect
-
+        End With
+        GridColumns()
+    End Sub
+    ''' <summary>The rules' columns this voucher shows (SM_frmFrameworkST hides the late-delivery ones).</summary>
+    Protected Overridable Sub GridColumns()
+        With dgbList
             .Columns("fMarginPlus").Visible = False   'Tmp
             .Columns("fChangeItem").Visible = False   'Tmp
             .Columns("fFarDevDate").Caption = "Cho giao trễ hạn"

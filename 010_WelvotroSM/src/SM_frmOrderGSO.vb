@@ -7,6 +7,7 @@ Imports DevExpress.Data.Filtering
 
 ''' <summary>
 ''' Picks the customer's parent orders and their lines for a sales order. The checked lines are saved under SessionID; the caller loads them.
+''' SM_frmOrderGSQ is this screen over the quotes (TransFrom).
 ''' </summary>
 Public Class SM_frmOrderGSO
     Inherits Welvotro.Libs.JS_Form
@@ -15,11 +16,15 @@ Public Class SM_frmOrderGSO
     Public Property OrglID As String = ""
     Public Property SODate As Date = Today
     Private Property List As New SM_clsOrderGet
+    ''' <summary>The documents picked from: the grids' layouts, the find bar and the row fields follow them.</summary>
+    Protected TransFrom As String = "SO"
+    ''' <summary>The find bar's filter before the customer's; the column that SODate (the calling document's date) limits.</summary>
+    Protected ExceptText As String = " ((S.iApp>=3) AND (S.iClosed=0) AND (S.IsParent=1)", DateField As String = "OrderDate"
 
     Private Sub Grid()
         dgcList.Dock = DockStyle.Fill
         With New JS_GridLayout
-            .GridID = "SO"
+            .GridID = TransFrom
             .GridView = dgvList
             .Layout()
         End With
@@ -35,7 +40,7 @@ Public Class SM_frmOrderGSO
 
         dgcItem.Dock = DockStyle.Fill
         With New JS_BandLayout
-            .GridID = "SO2SO"
+            .GridID = TransFrom & "2SO"
             .BandGrid = dgbItem
             .Layout()
         End With
@@ -61,9 +66,9 @@ Public Class SM_frmOrderGSO
             .IsLockNoneFind = False
             .FindDefaultAdd(FindDef)
             .FindDefaultAdd(FindOrgl)
-            .Except = " ((S.iApp>=3) AND (S.iClosed=0) AND (S.IsParent=1)"
+            .Except = ExceptText
             .Except &= " AND (S.ObjectID='" & Replace(ObjectID, "'", "''") & "'))"
-            .FindLoad("SO")
+            .FindLoad(TransFrom)
             .Find()
         End With
     End Sub
@@ -71,7 +76,7 @@ Public Class SM_frmOrderGSO
         List.ListLoad(where)
         dgcList.DataSource = List.ListBind
         ' Documents dated after the calling document are loaded but hidden.
-        dgvList.ActiveFilterCriteria = CriteriaOperator.Parse("[OrderDate] <= ?", SODate)
+        dgvList.ActiveFilterCriteria = CriteriaOperator.Parse("[" & DateField & "] <= ?", SODate)
     End Sub
     Private Sub TabPage(iTab As Byte)
         Select Case iTab
@@ -93,7 +98,7 @@ Public Class SM_frmOrderGSO
         Dim oSelected As New CZ_clsSelectedList
         With oSelected
             .SessionID = SessionID
-            .MenuID = "SO"
+            .MenuID = TransFrom
             .DataDel()
         End With
         For n As Integer = 0 To dgvList.GetSelectedRows.Count - 1
@@ -109,10 +114,10 @@ Public Class SM_frmOrderGSO
         oItem.DataDel()
         For Each row As DataRow In dgbItem.CheckSelection.SelectedRows
             With oItem.DataAdd
-                .Item("mRowID") = row("SOMRowID")
-                .Item("dRowID") = row("SODRowID")
+                .Item("mRowID") = row(TransFrom & "MRowID")
+                .Item("dRowID") = row(TransFrom & "DRowID")
             End With
-            MenuAllow.EntryID = row("SOID")
+            MenuAllow.EntryID = row(TransFrom & "ID")
         Next
         Return oItem.DataSave
     End Function
@@ -141,7 +146,7 @@ Public Class SM_frmOrderGSO
     End Sub
 
     Private Sub Me_Load(sender As Object, e As EventArgs) Handles Me.Load
-        List.TransID1 = "SO"
+        List.TransID1 = TransFrom
         ShowFull()
         Grid()
         FindBarLoad()

@@ -9,6 +9,10 @@ Imports DevExpress.XtraGrid.Views.Base
 Imports DevExpress.XtraGrid.Views.Grid
 Imports DevExpress.XtraGrid.Columns
 
+''' <summary>
+''' Sales journal (SM11). It runs the procedure named after the screen and the pivot reads [z<OutputName>_SM_tmp...2]: SM12, SM13, SM15,
+''' SM21, SM22, SM43, SM46, SM57, SM58 and SM81 are this screen under their own name.
+''' </summary>
 Public Class SM_rpt11Journal
     Inherits JS_Form
 
@@ -118,7 +122,7 @@ Public Class SM_rpt11Journal
 
                     ' The table name uses the same JS_OutputName passed as @OutputName, so the
                     ' procedure must have filled this table for the pivot to have data.
-                    .PivotStr = "SELECT * FROM [z" & JS_OutputName & "_SM_tmp11Journal2]"
+                    .PivotStr = "SELECT * FROM [z" & JS_OutputName & "_" & Replace(Name, "_rpt", "_tmp") & "2]"
                 End With
                 FR.FR_MenuFR.PivotShow(zPivot)
 
@@ -141,7 +145,7 @@ Public Class SM_rpt11Journal
         Try
             With JS_SVR
                 .SqlCmdType = CommandType.StoredProcedure
-                .SqlText = "SM_rpt11Journal"
+                .SqlText = Name
 
                 .SqlParaClear()
                 .SqlParaAdd("@SessionID", ParaFR.SessionID)

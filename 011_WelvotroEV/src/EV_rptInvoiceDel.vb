@@ -3,7 +3,8 @@ Imports Welvotro.Libs.JS_Common
 Imports Welvotro.FR
 
 ''' <summary>
-''' Bảng kê hóa đơn điện tử đã xóa bỏ trong kỳ, theo chi nhánh chọn: grid, pivot or report.
+''' Bảng kê hóa đơn điện tử đã xóa bỏ trong kỳ, theo chi nhánh chọn: grid, pivot or report. EV_rptInvoiceList is this
+''' screen under its own name: it runs the procedure named after the screen, whose pivot table is EV_tmp<name after EV_rpt>2.
 ''' </summary>
 Public Class EV_rptInvoiceDel
 
@@ -61,7 +62,7 @@ Public Class EV_rptInvoiceDel
                     .PivotFile = Me.Name
                     .Date1 = ParaFR.Date1
                     .Date2 = ParaFR.Date2
-                    .PivotStr = "SELECT * FROM [z" & JS_OutputName & "_EV_tmpInvoiceDel2]"
+                    .PivotStr = "SELECT * FROM [z" & JS_OutputName & "_EV_tmp" & Mid(Name, 7) & "2]"
                 End With
                 FR_MenuFR.PivotShow(objPiv)
             Case Else
@@ -73,7 +74,7 @@ Public Class EV_rptInvoiceDel
         Try
             With JS_SVR
                 .SqlCmdType = CommandType.StoredProcedure
-                .SqlText = "EV_rptInvoiceDel"
+                .SqlText = Name
                 .SqlParaClear()
                 .SqlParaAdd("@SessionID", ParaFR.SessionID)
                 .SqlParaAdd("@Date1", ParaFR.Date1)

@@ -547,6 +547,7 @@ BEGIN
            t.Staff = IFNULL(Staff, ''), t.Contents = IFNULL(Contents, ''), t.Pack = IFNULL(Pack, ''),
            t.IsLocked = IFNULL(IsLocked, 0)
      WHERE t.LotID = LotID;
+    SELECT TRUE AS IsReturn;
 END //
 
 CREATE PROCEDURE CL_spItemLot_Del(IN LotID VARCHAR(50))

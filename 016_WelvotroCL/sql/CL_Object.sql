@@ -11,7 +11,7 @@ CREATE TABLE CL_tblObjectGrp (
 );
 
 CREATE TABLE CL_tblObjectAddr (
-    MRowID         VARCHAR(50) NOT NULL PRIMARY KEY,
+    MRowID         VARCHAR(50) NOT NULL DEFAULT (REPLACE(UUID(), '-', '')) PRIMARY KEY,
     ObjectID       VARCHAR(50) NOT NULL DEFAULT '',
     Name           VARCHAR(250) NOT NULL DEFAULT '',
     Addr           VARCHAR(500) NOT NULL DEFAULT '',
@@ -23,7 +23,7 @@ CREATE TABLE CL_tblObjectAddr (
 );
 
 CREATE TABLE CL_tblObjectBank (
-    MRowID         VARCHAR(50) NOT NULL PRIMARY KEY,
+    MRowID         VARCHAR(50) NOT NULL DEFAULT (REPLACE(UUID(), '-', '')) PRIMARY KEY,
     ObjectID       VARCHAR(50) NOT NULL DEFAULT '',
     BankNo         VARCHAR(50) NOT NULL DEFAULT '',
     BankSwift      VARCHAR(50) NOT NULL DEFAULT '',
@@ -42,7 +42,7 @@ CREATE TABLE CL_tblObjectBank (
 );
 
 CREATE TABLE CL_tblObjectSigner (
-    RowID          VARCHAR(50) NOT NULL PRIMARY KEY,
+    RowID          VARCHAR(50) NOT NULL DEFAULT (REPLACE(UUID(), '-', '')) PRIMARY KEY,
     ObjectID       VARCHAR(50) NOT NULL DEFAULT '',
     SNSigner       VARCHAR(250) NOT NULL DEFAULT '',
     SNTitle        VARCHAR(250) NOT NULL DEFAULT '',
@@ -227,9 +227,14 @@ BEGIN
     CALL CL_spImport('CL_tblObjectSigner', 'RowID', '', OutputName);
 END //
 
+-- The object's one row (its name, and its settings or empty ones before the first save).
 CREATE PROCEDURE CL_spObjectDepart_Get(IN ObjectID VARCHAR(50))
 BEGIN
-    SELECT t.* FROM CL_tblObjectDepart t WHERE t.ObjectID = ObjectID ORDER BY t.ObjectID;
+    SELECT o.ObjectID, o.ObjectName1, IFNULL(t.BranchID, '') AS BranchID, IFNULL(t.SalaryAcctID, '') AS SalaryAcctID,
+           IFNULL(t.ExpAcctID, '') AS ExpAcctID, IFNULL(t.ProjID, '') AS ProjID, IFNULL(t.JobID, '') AS JobID, IFNULL(t.CostID, '') AS CostID,
+           IFNULL(t.iEmpMin, 0) AS iEmpMin, IFNULL(t.iEmpMax, 0) AS iEmpMax, IFNULL(t.iEmpAVG, 0) AS iEmpAVG
+      FROM CL_tblObjectList o LEFT JOIN CL_tblObjectDepart t ON t.ObjectID = o.ObjectID
+     WHERE o.ObjectID = ObjectID;
 END //
 
 CREATE PROCEDURE CL_spObjectDepart_Save(IN ObjectID VARCHAR(50), IN BranchID VARCHAR(50), IN SalaryAcctID VARCHAR(50), IN ExpAcctID VARCHAR(50), IN ProjID VARCHAR(50), IN JobID VARCHAR(50), IN CostID VARCHAR(50), IN iEmpMin INT, IN iEmpMax INT, IN iEmpAVG INT)

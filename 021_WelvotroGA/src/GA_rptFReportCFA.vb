@@ -5,11 +5,17 @@ Imports DevExpress.XtraGrid.Views.Grid
 Imports Welvotro.FR
 Imports DevExpress.XtraCharts
 
+''' <summary>
+''' Analysis report (GA98) over the procedure named after the screen. GA_rptFReportIX1 and GA_rptFReportIX2 are this
+''' screen under their own name, caption and pivot table.
+''' </summary>
 Public Class GA_rptFReportCFA
     Inherits JS_Form
 
     Private Property DataList As New DataTable                  'Luu tru report chinh
     Private Property ParaFR As New JS_ParaFR                   'Luu tru report truyen vao Fast report
+    ''' <summary>The table the procedure fills for the pivot, after z&lt;OutputName&gt;_.</summary>
+    Protected Property PivotTable As String = "GA_tmpFReportACF2"
 
     Private Sub Grid()
         '-Format Chart
@@ -87,7 +93,7 @@ Public Class GA_rptFReportCFA
                     .Date2 = ParaFR.Date2
                     ' This reads the table built under the same JS_OutputName passed as
                     ' @OutputName in RunSP, so the name must match what the procedure writes.
-                    .PivotStr = "SELECT * FROM [" & "z" & JS_OutputName & "_GA_tmpFReportACF2]"
+                    .PivotStr = "SELECT * FROM [" & "z" & JS_OutputName & "_" & PivotTable & "]"
                 End With
                 MenuFR.PivotShow(oci)
             Case Else
@@ -101,7 +107,7 @@ Public Class GA_rptFReportCFA
         Try
             With JS_SVR
                 .SqlCmdType = CommandType.StoredProcedure
-                .SqlText = "GA_rptFReportCFA"
+                .SqlText = Name
                 .SqlParaClear()
                 .SqlParaAdd("@SessionID", ParaFR.SessionID)
                 .SqlParaAdd("@PeriodID1", ParaFR.PeriodID1)

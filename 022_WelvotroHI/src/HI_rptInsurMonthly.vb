@@ -5,7 +5,7 @@ Imports Welvotro.Libs
 ''' <summary>
 ''' Report screen: social, health and unemployment insurance and union fee of each employee for one month (HI31).
 ''' The filter panel fills ParaFR; the procedure named after the screen returns the rows for the grid, or fills
-''' [z<OutputName>_HI_rptInsurMonthly] for the report and the pivot.
+''' [z<OutputName>_<procedure>] for the report and the pivot. HI_rptPitMonthly is this screen under its own name.
 ''' </summary>
 Public Class HI_rptInsurMonthly
     Private Property DataDetail As New DataTable
@@ -102,7 +102,7 @@ Public Class HI_rptInsurMonthly
                     .PivotFile = Me.Name
                     .Date1 = ParaFR.Date1
                     .Date2 = ParaFR.Date2
-                    .PivotStr = "SELECT * FROM [z" & JS_OutputName & "_HI_rptInsurMonthly]"
+                    .PivotStr = "SELECT * FROM [z" & JS_OutputName & "_" & Name & "]"
                 End With
                 MenuFR.PivotShow(_clsPivot)
             Case Else
@@ -114,7 +114,7 @@ Public Class HI_rptInsurMonthly
         Try
             With JS_SVR
                 .SqlCmdType = CommandType.StoredProcedure
-                .SqlText = "HI_rptInsurMonthly"
+                .SqlText = Name
                 .SqlParaClear()
                 .SqlParaAdd("@SessionID", ParaFR.SessionID)
                 .SqlParaAdd("@PeriodID", ParaFR.PeriodID)

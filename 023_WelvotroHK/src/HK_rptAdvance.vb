@@ -5,6 +5,7 @@ Imports Welvotro.AP
 ''' Advances on the work-completion bonus (HK_frmBonusAdv, bonus sheets marked IsAdv) of the chosen periods.
 ''' The branches, departments picked are saved under ParaFR.SessionID, where HK_rptAdvance reads
 ''' them; it returns the rows for the grid, or fills [z<OutputName>_HK_rptAdvance] for the report and the pivot.
+''' HK_rptBonus and HK_rptSalary are this screen under their own name: it runs the procedure named after the screen.
 ''' </summary>
 Public Class HK_rptAdvance
     Private Property DataDetail As New DataTable
@@ -40,7 +41,7 @@ Public Class HK_rptAdvance
                     .PivotFile = Name
                     .Date1 = ParaFR.Date1
                     .Date2 = ParaFR.Date2
-                    .PivotStr = "SELECT * FROM [z" & JS_Common.JS_OutputName & "_HK_rptAdvance]"
+                    .PivotStr = "SELECT * FROM [z" & JS_Common.JS_OutputName & "_" & Name & "]"
                 End With
                 FR.FR_MenuFR.PivotShow(Pivot)
             Case Else
@@ -52,7 +53,7 @@ Public Class HK_rptAdvance
         Try
             With JS_Common.JS_SVR
                 .SqlCmdType = CommandType.StoredProcedure
-                .SqlText = "HK_rptAdvance"
+                .SqlText = Name
                 .SqlParaClear()
                 .SqlParaAdd("@SessionID", ParaFR.SessionID)
                 .SqlParaAdd("@Date1", ParaFR.Date1)

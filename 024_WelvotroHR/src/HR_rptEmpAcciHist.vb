@@ -5,11 +5,15 @@ Imports Welvotro.SVR
 
 ''' <summary>
 ''' Report screen for the work accidents recorded between the two dates, filtered by branch, department and
-''' job title.
+''' job title. The other HR reports with these filters (HR_rptEmpActive, HR_rptEmpAllowance, HR_rptEmpBank, HR_rptEmpEnter,
+''' HR_rptEmpInsur, HR_rptEmpPunish, HR_rptEmpRetire, HR_rptEmpSalaryInc, HR_rptFoods, HR_rptMaternity, HR_rptViewChange) are
+''' this screen under their own name: it runs the procedure named after the screen, whose pivot table is [z<OutputName>_HR_tmp<name after HR_rpt>1].
 ''' </summary>
 Public Class HR_rptEmpAcciHist : Inherits JS_Form
     Private Property DataList As New DataTable
     Private Property ParaFR As New JS_ParaFR
+    ''' <summary>False for a report on one date: its procedure takes no @Date1 (the start date is then disabled).</summary>
+    Protected Property IsRange As Boolean = True
 
     Private Sub Me_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim oListed As AP_ucBranch = AP_Branch1
@@ -119,7 +123,7 @@ Public Class HR_rptEmpAcciHist : Inherits JS_Form
                     ' bracketed identifier. It uses the
                     ' same JS_OutputName passed to the procedure as @OutputName.
                     _strSQL = "SELECT * " &
-                                  "FROM [z" & Replace(JS_OutputName, "]", "]]") & "_HR_tmpEmpAcciHist1]"
+                                  "FROM [z" & Replace(JS_OutputName, "]", "]]") & "_HR_tmp" & Mid(Name, 7) & "1]"
                     .PivotStr = _strSQL
                 End With
                 FR_MenuFR.PivotShow(clsPivot)
@@ -128,7 +132,7 @@ Public Class HR_rptEmpAcciHist : Inherits JS_Form
         End Select
     End Sub
     ''' <summary>
-    ''' Runs HR_rptEmpAcciHist with the current filters and stores the result in DataList.
+    ''' Runs the procedure named after the screen with the current filters and stores the result in DataList.
     ''' </summary>
     Private Function RunSP(_FR As JS_ParaFR) As Boolean
         Dim bRunSQL As Boolean = False
@@ -136,11 +140,11 @@ Public Class HR_rptEmpAcciHist : Inherits JS_Form
             Dim cmd As JS_SqlSvr = JS_SVR
             With cmd
                 .SqlCmdType = CommandType.StoredProcedure
-                .SqlText = "HR_rptEmpAcciHist"
+                .SqlText = Name
 
                 .SqlParaClear()
                 .SqlParaAdd("@SessionID", _FR.SessionID)
-                .SqlParaAdd("@Date1", _FR.Date1)
+                If IsRange Then .SqlParaAdd("@Date1", _FR.Date1)
                 .SqlParaAdd("@Date2", _FR.Date2)
                 .SqlParaAdd("@DepartID", _FR.DepartID)
                 .SqlParaAdd("@JobTitleID", _FR.JobID)

@@ -3,12 +3,17 @@ Imports Welvotro.FR
 ''' <summary>
 ''' Box (product barcode) scans into a store (iTrans 2, no carton) in the period: each scan, or the sum by item, colour and size.
 ''' The procedure fills z<OutputName>_YS_tmp1Product1 (option 1), 2 (pivot) and 3 (option 2).
+''' YS_rpt2Product, YS_rptZDelivery, YS_rptZMaterial and YS_rptZProduct are this screen under their own name: it runs the
+''' procedure named after the screen and reads its tables z<OutputName>_YS_tmp<name after YS_rpt>1, 2 and 3.
 ''' </summary>
 Public Class YS_rpt1Product
     Inherits Libs.JS_Form
 
     Private Property RptData As New DataTable
     Public Property ParaFR As New JS_ParaFR
+    ''' <summary>The rows' order of option 1 and of option 2.</summary>
+    Protected Property Order1 As String = "StoreID, ScanDate, Barcode"
+    Protected Property Order2 As String = "StoreID, ItemID, ColorID, SizeID"
 
     Private Sub IniGrid()
         dgcGrid.Dock = DockStyle.Fill
@@ -55,7 +60,7 @@ Public Class YS_rpt1Product
                     .PivotFile = Me.Name
                     .Date1 = ParaFR.Date1
                     .Date2 = ParaFR.Date2
-                    .PivotStr = "SELECT * FROM [z" & JS_OutputName & "_YS_tmp1Product2]"
+                    .PivotStr = "SELECT * FROM [z" & JS_OutputName & "_YS_tmp" & Mid(Name, 7) & "2]"
                 End With
                 FR_MenuFR.PivotShow(pv)
             Case Else
@@ -68,7 +73,7 @@ Public Class YS_rpt1Product
         Try
             With JS_SVR
                 .SqlCmdType = CommandType.StoredProcedure
-                .SqlText = "YS_rpt1Product"
+                .SqlText = Name
                 .SqlParaClear()
                 .SqlParaAdd("@SessionID", ParaFR.SessionID)
                 .SqlParaAdd("@Date1", ParaFR.Date1)
@@ -84,9 +89,9 @@ Public Class YS_rpt1Product
                 If bRunSP Then
                     .SqlCmdType = CommandType.Text
                     If AP_Option21.Value = 1 Then
-                        .SqlText = "SELECT * FROM [z" & JS_OutputName & "_YS_tmp1Product1] ORDER BY StoreID, ScanDate, Barcode"
+                        .SqlText = "SELECT * FROM [z" & JS_OutputName & "_YS_tmp" & Mid(Name, 7) & "1] ORDER BY " & Order1
                     Else
-                        .SqlText = "SELECT * FROM [z" & JS_OutputName & "_YS_tmp1Product3] ORDER BY StoreID, ItemID, ColorID, SizeID"
+                        .SqlText = "SELECT * FROM [z" & JS_OutputName & "_YS_tmp" & Mid(Name, 7) & "3] ORDER BY " & Order2
                     End If
                     .SqlParaClear()
                     RptData = .ReturnDataTable

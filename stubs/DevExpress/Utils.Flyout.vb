@@ -83,7 +83,7 @@ Namespace DevExpress.Utils
                 Return Visible
             End Get
         End Property
-        ''' Places the panel at its owner's anchor corner and shows it on top.
+        ''' Places the panel on its owner's form (over a designer parent that may be hidden), at the owner's anchor corner, on top.
         Public Sub ShowPopup()
             ShowPopup(False)
         End Sub
@@ -91,8 +91,11 @@ Namespace DevExpress.Utils
             Dim a As New FlyoutPanelEventArgs
             RaiseEvent Showing(Me, a)
             If a.Cancel Then Return
-            Dim host = If(Parent, CType(If(ParentForm, OwnerControl?.FindForm()), Control))
-            If host IsNot Nothing AndAlso Parent Is Nothing Then host.Controls.Add(Me)
+            Dim host = If(CType(OwnerControl?.FindForm(), Control), If(ParentForm, Parent))
+            If host IsNot Nothing AndAlso Parent IsNot host Then
+                If Parent IsNot Nothing Then Location = host.PointToClient(Parent.PointToScreen(Location))
+                host.Controls.Add(Me)
+            End If
             If OwnerControl IsNot Nothing AndAlso Parent IsNot Nothing AndAlso Options.AnchorType <> Win.PopupToolWindowAnchor.Manual Then
                 Dim r = Parent.RectangleToClient(OwnerControl.RectangleToScreen(OwnerControl.ClientRectangle))
                 Dim x = r.Left, y = r.Top

@@ -595,7 +595,25 @@ Namespace DevExpress.XtraEditors
     Partial Public Class DateEdit
         Inherits PopupBaseEdit
         Private _cal As MonthCalendar
-        Public Event DateTimeChanged As EventHandler
+        Private _dateTimeChanged As EventHandler
+        ''' A "DateTime" binding hooks this event as it is added: its NULL shows empty and empty goes back as NULL
+        ''' (Mono's binding can't turn DBNull into a Date).
+        Public Custom Event DateTimeChanged As EventHandler
+            AddHandler(value As EventHandler)
+                Dim b = TryCast(value.Target, Binding)
+                If b IsNot Nothing Then
+                    b.NullValue = Date.MinValue
+                    AddHandler b.Parse, Sub(s, e) If Date.MinValue.Equals(e.Value) Then e.Value = DBNull.Value
+                End If
+                _dateTimeChanged = CType([Delegate].Combine(_dateTimeChanged, value), EventHandler)
+            End AddHandler
+            RemoveHandler(value As EventHandler)
+                _dateTimeChanged = CType([Delegate].Remove(_dateTimeChanged, value), EventHandler)
+            End RemoveHandler
+            RaiseEvent(sender As Object, e As EventArgs)
+                If _dateTimeChanged IsNot Nothing Then _dateTimeChanged(sender, e)
+            End RaiseEvent
+        End Event
         Public Property UpdateSelectionWhenNavigating As Boolean
         Protected Overrides Function CreateRepositoryItem() As RepositoryItem
             Return New RepositoryItemDateEdit()

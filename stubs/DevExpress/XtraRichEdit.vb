@@ -164,10 +164,25 @@ Namespace DevExpress.XtraRichEdit
         Public Sub SaveDocumentAs()
             Using dlg As New SaveFileDialog With {.Filter = "Rich Text (*.rtf;*.doc)|*.rtf;*.doc|Text (*.txt)|*.txt", .FileName = Options.DocumentSaveOptions.CurrentFileName}
                 If dlg.ShowDialog(FindForm()) <> DialogResult.OK Then Return
-                SaveFile(dlg.FileName, If(dlg.FileName.EndsWith(".txt", StringComparison.OrdinalIgnoreCase), RichTextBoxStreamType.PlainText, RichTextBoxStreamType.RichText))
+                File.WriteAllText(dlg.FileName, If(dlg.FileName.EndsWith(".txt", StringComparison.OrdinalIgnoreCase), Text, UnicodeRtf()))
                 Options.DocumentSaveOptions.CurrentFileName = dlg.FileName
             End Using
         End Sub
+
+        ''' The RTF with each letter past ASCII as \uN? (Mono writes \' and the letter's whole code in hex, which no reader takes).
+        Private Function UnicodeRtf() As String
+            Dim rtf = Me.Rtf, at = 0
+            For Each c In Text
+                If AscW(c) < 128 Then Continue For
+                Dim esc = "\'" & Hex(AscW(c))
+                at = rtf.IndexOf(esc, at, StringComparison.Ordinal)
+                If at < 0 Then Exit For
+                Dim u = "\u" & If(AscW(c) > 32767, AscW(c) - 65536, AscW(c)) & "?"
+                rtf = rtf.Substring(0, at) & u & rtf.Substring(at + esc.Length)
+                at += u.Length
+            Next
+            Return rtf
+        End Function
 
         ''' Prints the document's lines on the printer the user picks.
         Public Sub ShowPrintDialog()

@@ -550,3 +550,15 @@ UPDATE AP_tblGridColu c SET c.IsFixed = 1 WHERE c.GridID = 'CLI' AND c.ColName I
 UPDATE AP_tblGridColu c SET c.IsSum = 1 WHERE c.GridID = 'CLW1D' AND c.ColName = 'iChar';
 UPDATE AP_tblGridColu c SET c.IsAllowEdit = 1 WHERE (c.GridID = 'CLW1D' AND c.ColName IN ('AutoType', 'iChar', 'AutoText', 'Remark', 'iRow'))
     OR (c.GridID = 'CLW2' AND c.ColName = 'ItemPlanID') OR (c.GridID = 'CLW3' AND c.ColName = 'SeriesID') OR (c.GridID = 'CLIV' AND c.ColName = 'ValueID');
+-- The columns that "Update dữ liệu từ Excel" offers (AP_spExcelUpdate_Get): the screen's table columns but its key and creator.
+UPDATE AP_tblGridColu c
+  JOIN (SELECT 'CLIA' AS GridID, 'CL_tblItemAbc' AS TblName, 'AbcID' AS KeyName UNION ALL SELECT 'CLIC', 'CL_tblItemColor', 'ColorID'
+        UNION ALL SELECT 'CLIG', 'CL_tblItemGrp', 'ItemGrpID' UNION ALL SELECT 'CLIE', 'CL_tblItemIEMode', 'IEModeID'
+        UNION ALL SELECT 'CLI', 'CL_tblItemList', 'ItemID' UNION ALL SELECT 'CLIP', 'CL_tblItemPlan', 'ItemPlanID'
+        UNION ALL SELECT 'CLID', 'CL_tblItemSeries', 'SeriesID' UNION ALL SELECT 'CLIZ', 'CL_tblItemSize', 'SizeID'
+        UNION ALL SELECT 'CLHJ', 'CL_tblJobTitle', 'JobTitleID' UNION ALL SELECT 'CLL', 'CL_tblLocalList', 'LocalID'
+        UNION ALL SELECT 'CLO', 'CL_tblObjectList', 'ObjectID' UNION ALL SELECT 'CLXMJ', 'CL_tblPMStep', 'StepID'
+        UNION ALL SELECT 'CLPR', 'CL_tblPRTypeList', 'PRTypeID') m ON m.GridID = c.GridID
+  JOIN information_schema.COLUMNS k ON k.TABLE_SCHEMA = DATABASE() AND k.TABLE_NAME = m.TblName AND k.COLUMN_NAME = c.ColField
+   SET c.IsExcelUpdate = 1
+ WHERE c.ColField NOT IN (m.KeyName, 'CreatorID', 'CreatedDate');

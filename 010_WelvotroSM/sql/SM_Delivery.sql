@@ -1,0 +1,144 @@
+-- Delivery notes (SI) and sales returns (ST): the document itself is a GA_tblEntry row (with GA_tblEntryDev for delivery and
+-- invoice); SM_tblDelivery holds its sales side (debt customer and account, payment, staff, deliverer, VAT account), one row
+-- a document; SM_tblDeliveryItem its lines' goods and amounts, SM_tblDeliverySub the same lines' links to the sales order
+-- (SOMRowID/SODRowID) and remarks, keyed by the line's RowID. SF_Selling reads them to post a note to the order API.
+
+CREATE TABLE SM_tblDelivery (
+    MRowID     VARCHAR(20)  NOT NULL PRIMARY KEY,
+    DebtDate   DATETIME     NULL,
+    DebtObjID  VARCHAR(50)  NOT NULL DEFAULT '',
+    DebtAcctID VARCHAR(50)  NOT NULL DEFAULT '',
+    PaymentID  VARCHAR(50)  NOT NULL DEFAULT '',
+    StaffID    VARCHAR(50)  NOT NULL DEFAULT '',
+    DeliverID  VARCHAR(50)  NOT NULL DEFAULT '',
+    VatAcctID  VARCHAR(50)  NOT NULL DEFAULT '',
+    CostAcctID VARCHAR(50)  NOT NULL DEFAULT '',
+    ProjID     VARCHAR(50)  NOT NULL DEFAULT '',
+    JobID      VARCHAR(50)  NOT NULL DEFAULT '',
+    CostID     VARCHAR(50)  NOT NULL DEFAULT '',
+    IsST       BOOLEAN      NOT NULL DEFAULT 0,
+    IsNoneVat  BOOLEAN      NOT NULL DEFAULT 0,
+    IsVatCost  BOOLEAN      NOT NULL DEFAULT 0,
+    DebtID     VARCHAR(20)  NOT NULL DEFAULT ''
+);
+
+CREATE TABLE SM_tblDeliveryItem (
+    RowID      VARCHAR(20)   NOT NULL PRIMARY KEY,
+    MRowID     VARCHAR(20)   NOT NULL,
+    ItemID     VARCHAR(50)   NOT NULL DEFAULT '',
+    ColorID    VARCHAR(25)   NOT NULL DEFAULT 'ZZZ',
+    SizeID     VARCHAR(25)   NOT NULL DEFAULT 'ZZZ',
+    AbcID      VARCHAR(25)   NOT NULL DEFAULT 'ZZZ',
+    LotID      VARCHAR(25)   NOT NULL DEFAULT '',
+    UMID       VARCHAR(50)   NOT NULL DEFAULT '',
+    QtyUM      DECIMAL(18,4) NOT NULL DEFAULT 0,
+    QtyUM1     DECIMAL(18,4) NOT NULL DEFAULT 0,
+    QtyUM2     DECIMAL(18,4) NOT NULL DEFAULT 0,
+    QtyUM3     DECIMAL(18,4) NOT NULL DEFAULT 0,
+    UnitUM     DECIMAL(18,4) NOT NULL DEFAULT 0,
+    OrglAmt    DECIMAL(18,4) NOT NULL DEFAULT 0,
+    BaseAmt    DECIMAL(18,4) NOT NULL DEFAULT 0,
+    VatID      VARCHAR(10)   NOT NULL DEFAULT '',
+    OrglAmtVat DECIMAL(18,4) NOT NULL DEFAULT 0,
+    BaseAmtVat DECIMAL(18,4) NOT NULL DEFAULT 0,
+    StoreID    VARCHAR(50)   NOT NULL DEFAULT '',
+    LocalID    VARCHAR(50)   NOT NULL DEFAULT '',
+    iRow       INT           NOT NULL DEFAULT 0,
+    KEY (MRowID)
+);
+
+CREATE TABLE SM_tblDeliverySub (
+    RowID    VARCHAR(20)  NOT NULL PRIMARY KEY,
+    MRowID   VARCHAR(20)  NOT NULL,
+    SOMRowID VARCHAR(20)  NOT NULL DEFAULT '',
+    SODRowID VARCHAR(20)  NOT NULL DEFAULT '',
+    IRSRowID VARCHAR(20)  NOT NULL DEFAULT '',
+    SIMRowID VARCHAR(20)  NOT NULL DEFAULT '',
+    Remark1  VARCHAR(250) NOT NULL DEFAULT '',
+    Remark2  VARCHAR(250) NOT NULL DEFAULT '',
+    Label    VARCHAR(20)  NOT NULL DEFAULT '',
+    KEY (MRowID)
+);
+
+-- The note's commissions (SM_clsDelivery.ComLoad, the screens' commission grid SIC/STC), as the order's.
+CREATE TABLE SM_tblDeliveryCom (
+    RowID      VARCHAR(20)   NOT NULL PRIMARY KEY,
+    MRowID     VARCHAR(20)   NOT NULL,
+    ReceiverID VARCHAR(50)   NOT NULL DEFAULT '',
+    ItemID     VARCHAR(50)   NOT NULL DEFAULT '',
+    QtyUM1     DECIMAL(18,4) NOT NULL DEFAULT 0,
+    QtyUM2     DECIMAL(18,4) NOT NULL DEFAULT 0,
+    UnitCom1   DECIMAL(18,4) NOT NULL DEFAULT 0,
+    UnitCom2   DECIMAL(18,4) NOT NULL DEFAULT 0,
+    PerCom     DECIMAL(18,4) NOT NULL DEFAULT 0,
+    BaseAmt    DECIMAL(18,4) NOT NULL DEFAULT 0,
+    ComAmt     DECIMAL(18,4) NOT NULL DEFAULT 0,
+    KEY (MRowID)
+);
+
+DELIMITER //
+
+-- The notes of TransID (SM_frmDelivery SI, SM_frmReturn ST; alias G in the screens' Where), with the fields their headers
+-- bind (the debt, invoice and customs dates the document's when none is kept, as the screens set them). The lines' accounts
+-- and the debt's second account are not kept apart yet: they come as the note's.
+CREATE PROCEDURE SM_spDelivery_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
+BEGIN
+    SET @SM_sql = CONCAT('SELECT G.* FROM (SELECT e.MRowID, e.DocumentID, e.DocumentDate, DATE_FORMAT(e.DocumentDate, ''%Y/%m'') AS PeriodID, ',
+        'e.EntryTime, e.Memo1, e.Memo2, e.ObjectID, IFNULL(o.ObjectName1, '''') AS ObjectName1, e.BranchID, e.TransID, e.iData, ',
+        'e.OrglID, e.OrglRate, e.iApp, e.iClosed, e.CreatorID, 0 AS iColor, 0 AS iHadSV, '''' AS RefID, ',
+        'IFNULL(s.DebtDate, e.DocumentDate) AS DebtDate, IFNULL(s.DebtObjID, '''') AS DebtObjID, IFNULL(s.DebtAcctID, '''') AS DebtAcctID, ',
+        'IFNULL(s.DebtAcctID, '''') AS DebtAcctID2, IFNULL(s.DebtID, '''') AS DebtID, IFNULL(s.PaymentID, '''') AS PaymentID, ',
+        'IFNULL(s.StaffID, '''') AS StaffID, IFNULL(s.DeliverID, '''') AS DeliverID, IFNULL(s.VatAcctID, '''') AS VatAcctID, ',
+        'IFNULL(s.CostAcctID, '''') AS CostAcctID, IFNULL(s.ProjID, '''') AS ProjID, IFNULL(s.JobID, '''') AS JobID, ',
+        'IFNULL(s.CostID, '''') AS CostID, IFNULL(s.IsNoneVat, 0) AS IsNoneVat, IFNULL(s.IsVatCost, 0) AS IsVatCost, ',
+        'IFNULL(v.DevTruckID, '''') AS DevTruckID, IFNULL(v.DevAddrID, '''') AS DevAddrID, IFNULL(v.DevShipper, '''') AS DevShipper, ',
+        'IFNULL(v.DevReceiver, '''') AS DevReceiver, IFNULL(v.DevDriver, '''') AS DevDriver, IFNULL(v.DevTruck, '''') AS DevTruck, ',
+        'IFNULL(v.DevAddr, '''') AS DevAddr, IFNULL(v.DevTel, '''') AS DevTel, IFNULL(v.DevWeigh, '''') AS DevWeigh, ',
+        'IFNULL(v.DevRemark, '''') AS DevRemark, IFNULL(v.Invoice, '''') AS Invoice, IFNULL(v.InvForm, '''') AS InvForm, ',
+        'IFNULL(v.InvSeri, '''') AS InvSeri, IFNULL(v.InvNo, '''') AS InvNo, IFNULL(v.InvDate, e.DocumentDate) AS InvDate, IFNULL(v.InvName, '''') AS InvName, ',
+        'IFNULL(v.InvAddr, '''') AS InvAddr, IFNULL(v.InvCode, '''') AS InvCode, IFNULL(v.InvIDNo, '''') AS InvIDNo, ',
+        'IFNULL(v.InvBuyer, '''') AS InvBuyer, IFNULL(v.InvMode, '''') AS InvMode, IFNULL(v.InvRemark, '''') AS InvRemark, ',
+        'IFNULL(v.CusNo, '''') AS CusNo, IFNULL(v.CusDate, e.DocumentDate) AS CusDate, IFNULL(v.CusNationID, '''') AS CusNationID, IFNULL(v.CusText, '''') AS CusText, ',
+        'IFNULL(v.CusItem, '''') AS CusItem, IFNULL(v.CusTruck, '''') AS CusTruck, ',
+        '(SELECT IFNULL(SUM(d.OrglAmt), 0) FROM SM_tblDeliveryItem d WHERE d.MRowID = e.MRowID) AS OrglAmt, ',
+        '(SELECT IFNULL(SUM(d.BaseAmt), 0) FROM SM_tblDeliveryItem d WHERE d.MRowID = e.MRowID) AS BaseAmt ',
+        'FROM GA_tblEntry e JOIN SM_tblDelivery s ON s.MRowID = e.MRowID LEFT JOIN GA_tblEntryDev v ON v.MRowID = e.MRowID ',
+        'LEFT JOIN CL_tblObjectList o ON o.ObjectID = e.ObjectID WHERE e.TransID = ?) G ',
+        IFNULL(`Where`, ''), ' ORDER BY G.DocumentDate, G.DocumentID');
+    PREPARE SM_stmt FROM @SM_sql;
+    EXECUTE SM_stmt USING TransID;
+    DEALLOCATE PREPARE SM_stmt;
+END //
+
+-- The note's lines with their order links and remarks and the item's name and units (IsTemp: none are staged yet, so none);
+-- discounts and the lines' accounts are not kept apart yet: they come as 0 and empty.
+CREATE PROCEDURE SM_spDeliveryItem_Load(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN MRowID VARCHAR(20), IN IsTemp BOOLEAN)
+BEGIN
+    SELECT d.RowID, d.MRowID, IFNULL(b.SOMRowID, '') AS SOMRowID, IFNULL(b.SODRowID, '') AS SODRowID,
+           IFNULL(b.IRSRowID, '') AS IRSRowID, IFNULL(b.SIMRowID, '') AS SIMRowID, d.ItemID,
+           IFNULL(i.ItemName1, '') AS ItemName1, IFNULL(i.ItemName1, '') AS CellHint, IFNULL(i.iItem, 0) AS iItem,
+           d.ColorID, d.SizeID, d.AbcID, d.LotID, '' AS IdentityID, d.UMID, IFNULL(i.UMID1, '') AS UMID1,
+           IFNULL(i.UMID2, '') AS UMID2, IFNULL(i.UMID3, '') AS UMID3, IFNULL(i.Factor, 1) AS Factor,
+           IFNULL(i.Factor1, 1) AS Factor1, IFNULL(i.Factor3, 1) AS Factor3, d.QtyUM, d.QtyUM1, d.QtyUM2, d.QtyUM3, d.UnitUM,
+           d.OrglAmt, d.BaseAmt, 0 AS PercentDis, 0 AS OrglAmtDis, 0 AS BaseAmtDis, d.OrglAmt AS OrglAmtBefVat,
+           d.BaseAmt AS BaseAmtBefVat, d.VatID, d.OrglAmtVat, d.BaseAmtVat, d.OrglAmt + d.OrglAmtVat AS OrglAmtAftVat,
+           d.BaseAmt + d.BaseAmtVat AS BaseAmtAftVat, d.StoreID, d.LocalID, '' AS IvmAcctID, '' AS OffAcctID, '' AS SaleAcctID,
+           '' AS DisAcctID, '' AS ProjID, '' AS SignalID, '' AS FrameID, 0 AS CostUM1, 0 AS CostUM2, 0 AS CostAmt,
+           IFNULL(b.Remark1, '') AS Remark1, IFNULL(b.Remark2, '') AS Remark2, IFNULL(b.Label, '') AS Label, d.iRow
+      FROM SM_tblDeliveryItem d
+      LEFT JOIN SM_tblDeliverySub b ON b.RowID = d.RowID
+      LEFT JOIN CL_tblItemList i ON i.ItemID = d.ItemID
+     WHERE d.MRowID = MRowID AND NOT IsTemp
+     ORDER BY d.iRow;
+END //
+
+-- The note's commissions with the receiver's name (IsTmp is 0 from the screens: the saved ones).
+CREATE PROCEDURE SM_spDeliveryCom_Load(IN MRowID VARCHAR(20), IN IsTmp TINYINT)
+BEGIN
+    SELECT c.RowID, c.MRowID, c.ReceiverID, IFNULL(o.ObjectName1, '') AS ReceiverName, c.ItemID, c.QtyUM1, c.QtyUM2,
+           c.UnitCom1, c.UnitCom2, c.PerCom, c.BaseAmt, c.ComAmt
+      FROM SM_tblDeliveryCom c LEFT JOIN CL_tblObjectList o ON o.ObjectID = c.ReceiverID
+     WHERE c.MRowID = MRowID;
+END //
+
+DELIMITER ;
