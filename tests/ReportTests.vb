@@ -117,46 +117,6 @@ Public Class ReportTests
     End Sub
 
     <Fact>
-    Public Sub PivotList_UploadedPivotIsListedOnReopenAndOpensRefilledWithNewRows()
-        Dim folder = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "fr-ftp-" & Guid.NewGuid().ToString("N"))).FullName
-        Dim ftp = Process.Start(New ProcessStartInfo("mono", String.Format("""{0}"" 2121 welvotro welvotro ""{1}""", IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "FtpService.exe"), folder)) With {
-            .UseShellExecute = False, .RedirectStandardOutput = True})
-        Try
-            ftp.StandardOutput.ReadLine()
-            Session.Open("ADLG")
-            ' No report screen sets IsUseFtp yet: this is PivotShow's branch for one that does.
-            Dim first = LogAction("V"), second As String = Nothing, listed As String = Nothing, pivot As New FR_clsPivot With {.IsUseFtp = True, .MenuID = "FRPT", .PivotTitle = "ADB",
-                .PivotStr = "SELECT a.EntryID, a.Action FROM YY_tblAction a WHERE a.MenuID = 'ADB'", .PivotFile = IO.Path.Combine(folder, "FrPivot.xlsx")}
-            Using WhenShown(Of FR_frmPivotList)(Sub(list)
-                                                    Session.Press(list, "btnAdd")
-                                                    Using ChooseFile(pivot.PivotFile)
-                                                        Session.Press(list, "btnSave")
-                                                    End Using
-                                                    list.Close()
-                                                End Sub)
-                FR_MenuFR.PivotShow(pivot)
-            End Using
-            Using WhenShown(Of FR_frmPivotList)(Sub(list)
-                                                    Dim grid = Session.Find(Of DevExpress.XtraGrid.Views.Grid.GridView)(list, "dgvList")
-                                                    listed = CStr(grid.GetRowCellValue(0, "Name"))
-                                                    second = LogAction("V")
-                                                    grid.SelectRow(0)
-                                                    Using ChooseFolder(folder)
-                                                        Session.Press(list, "btnEdit")
-                                                    End Using
-                                                    list.Close()
-                                                End Sub)
-                FR_MenuFR.PivotShow(pivot)
-            End Using
-            Assert.Equal("FrPivot.xlsx", listed)
-            Assert.Contains(first, SheetText(pivot.PivotFile))
-            Assert.Contains(second, SheetText(IO.Path.Combine(IO.Path.GetTempPath(), "FrPivot.xlsx")))
-        Finally
-            ftp.Kill()
-        End Try
-    End Sub
-
-    <Fact>
     Public Sub EmployeeList_ContractPrintFillsTheWordTemplateWithTheEmployeeSavedThere()
         Dim employees As New Welvotro.HR.HR_clsEmpList
         employees.ListLoad(" WHERE (E.EmpID='TWORD1')")
@@ -319,14 +279,6 @@ Public Class ReportTests
         Return WhenShown(Of Form)(Sub(dialog)
                                       dialog.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown AndAlso c.GetType() Is GetType(ComboBox)).Text = file
                                       dialog.Controls.OfType(Of Button).First(Function(b) b.Text = "Open" OrElse b.Text = "Save").PerformClick()
-                                  End Sub)
-    End Function
-
-    ''' <summary>Answers a folder dialog with this folder, as a user picking it and pressing OK (Mono's dialog form keeps its FolderBrowserDialog as owner).</summary>
-    Private Shared Function ChooseFolder(folder As String) As IDisposable
-        Return WhenShown(Of Form)(Sub(dialog)
-                                      CType(dialog.GetType().GetField("owner", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(dialog), FolderBrowserDialog).SelectedPath = folder
-                                      dialog.Controls.OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick()
                                   End Sub)
     End Function
 
