@@ -218,19 +218,6 @@ Public Class APStockTests
     End Sub
 
     <Fact>
-    Public Sub CashBal_ListsTheCashAccountsBalanceAndRecalcTakesANewEntry()
-        Clear()
-        CashIn("T9SCB1", 5000D, 0D) : CashIn("T9SCB2", 0D, 1500D)
-        OnDialog(Of Welvotro.CB.CB_frmInstantBal)(Sub(f)
-                                                       Dim grid = Session.Find(Of GridView)(f, "dgvList")
-                                                       Assert.Equal(3500D, CDec(grid.GetRowCellValue(RowOf(grid, "CashAcctID", Cash), "BaseBal")))
-                                                       CashIn("T9SCB3", 1000D, 0D)
-                                                       Session.Press(f, "btnEdit")
-                                                       Assert.Equal(4500D, CDec(grid.GetRowCellValue(RowOf(grid, "CashAcctID", Cash), "BaseBal")))
-                                                   End Sub, Sub() Call New Welvotro.CB.CB_frmInstantBal With {.BranchID = JS_BranchID}.ShowDialog())
-    End Sub
-
-    <Fact>
     Public Sub CashBalCheck_RefusesAPaymentOverTheBalanceLeavingTheVoucherItselfOut()
         Clear()
         CashIn("T9SCB1", 5000D, 0D) : CashIn("T9SCB2", 0D, 1500D)

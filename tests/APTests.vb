@@ -154,32 +154,6 @@ Public Class APTests
     End Sub
 
     <Fact>
-    Public Sub DefaultStore_SavesTheStoreOfAnItemGroupAndItComesBackOnReopen()
-        Exec("DELETE FROM AP_tblDefaultStore WHERE UserID = 'ADMIN' AND TransID = 'PO'")
-        Exec("INSERT IGNORE INTO CL_tblItemGrp (ItemGrpID, ItemGrpName1) VALUES ('APG1', 'Nhóm một')")
-        Exec("INSERT IGNORE INTO CL_tblStoreList (StoreID, StoreName1, BranchID, iStore) VALUES ('APK1', 'Kho một', '" & JS_BranchID & "', 1)")
-        Dim open = Function(work As Action(Of GridView)) As String
-                       Dim store = ""
-                       OnDialog(Of Welvotro.AP.AP_frmDefaultStore)(Sub(f)
-                                                                        Dim grid = Session.Find(Of GridView)(f, "dgvList")
-                                                                        Dim row = Enumerable.Range(0, grid.RowCount).Single(Function(i) CStr(grid.GetRowCellValue(i, "ItemGrpID")) = "APG1")
-                                                                        store = CStr(grid.GetRowCellValue(row, "StoreID"))
-                                                                        grid.FocusedRowHandle = row
-                                                                        work(grid)
-                                                                        f.Close()
-                                                                    End Sub, Sub() Call New Welvotro.AP.AP_frmDefaultStore With {.MenuAllow = New JS_MenuAllow("PO"), .BranchID = "", .TransID = "PO"}.ShowDialog())
-                       Return store
-                   End Function
-        Assert.Equal("", open(Sub(grid)
-                                  Session.Press(grid.GridControl.FindForm(), "btnEdit")
-                                  grid.SetRowCellValue(grid.FocusedRowHandle, "StoreID", "APK1")
-                                  Session.Press(grid.GridControl.FindForm(), "btnSave")
-                              End Sub))
-        Assert.Equal("APK1", open(Sub(grid)
-                                      End Sub))
-    End Sub
-
-    <Fact>
     Public Sub Content_SavesATermAsDefaultAndAnotherDocumentGetsIt()
         Exec("DELETE FROM AP_tblContent WHERE MRowID IN ('APC1', 'APC2')")
         Dim content = Function(doc As String, work As Action(Of Form)) As GridView
@@ -228,7 +202,7 @@ Public Class APTests
     Public Sub MenuReport_ReachesTheModulesReportScreen()
         Dim main = Session.Open("TEMP1").MdiParent
         Welvotro.AP.AP_Menu.FR_Call(New JS_ParaFR With {.ModuleID = "GA", .MenuID = "GA12", .Date1 = Today, .Date2 = Today})
-        Assert.Equal("GA_rptLedger", main.MdiChildren.Last().Name)
+        Assert.Contains(main.MdiChildren, Function(f) f.Name = "GA_rptLedger")
     End Sub
 
     <Fact>

@@ -23,11 +23,12 @@ Public Module Program
         Application.Run(New frmMain)
     End Sub
 
-    ''' <summary>The settings, combos, find bars and module setups that every screen reads.</summary>
+    ''' <summary>The settings, combos, find bars, module setups and object list that every screen reads.</summary>
     Public Sub SetupLoad()
         JS_SetupAP = New AP_clsSetup
         AD_Menu.AD_Setup1_Load()
         AD_Menu.AD_Setup2_Load()
+        Call New CL.CL_slkObjectList().DataLoad()
     End Sub
 
 End Module

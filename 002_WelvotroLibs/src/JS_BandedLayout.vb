@@ -106,7 +106,7 @@ Public Class JS_BandedLayout
             ' Name, Caption, FieldName, Width, ColType, the flags and NumMin/NumMax are converted
             ' without a null check. Only ColTips and ColFormat fall back to an empty string.
             .Name = row("ColName")
-            .Caption = row("ColCaption")
+            .Caption = row("GridCaption")
             .FieldName = row("ColField")
             .Width = row("ColWidth")
             .UnboundType = row("ColType")

@@ -49,14 +49,15 @@ BEGIN
     DEALLOCATE PREPARE AD_stmt;
 END //
 
--- The unlocked branches where the user may run MenuID (an administrator: all of them).
+-- The unlocked branches where the user may run MenuID (an administrator: all of them), with the user's add, edit and delete rights there.
 CREATE PROCEDURE AD_spBranchList_Allow(IN UserID VARCHAR(20), IN MenuID VARCHAR(10), IN iMRP TINYINT)
 BEGIN
-    SELECT b.BranchID, b.BranchName1, b.BranchName1 AS BranchName, b.CodeID
+    SELECT b.BranchID, b.BranchName1, b.BranchName1 AS BranchName, b.CodeID, (u.UserID IS NOT NULL OR IFNULL(a.IsAdd, 0)) AS IsAdd,
+           (u.UserID IS NOT NULL OR IFNULL(a.IsEdit, 0)) AS IsEdit, (u.UserID IS NOT NULL OR IFNULL(a.IsDel, 0)) AS IsDel
       FROM AD_tblBranchList b
-     WHERE b.IsLocked = 0
-       AND (EXISTS (SELECT 1 FROM AD_tblUserList u WHERE u.UserID = UserID AND u.IsAdmin = 1)
-            OR EXISTS (SELECT 1 FROM AD_tblMenuAllow a WHERE a.UserID = UserID AND a.BranchID = b.BranchID AND a.MenuID = MenuID AND a.IsRun = 1))
+      LEFT JOIN AD_tblUserList u ON u.UserID = UserID AND u.IsAdmin = 1
+      LEFT JOIN AD_tblMenuAllow a ON a.UserID = UserID AND a.BranchID = b.BranchID AND a.MenuID = MenuID
+     WHERE b.IsLocked = 0 AND (u.UserID IS NOT NULL OR a.IsRun = 1)
      ORDER BY b.BranchID;
 END //
 

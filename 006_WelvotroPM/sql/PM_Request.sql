@@ -102,7 +102,8 @@ BEGIN
     DEALLOCATE PREPARE PM_stmt;
 END //
 
--- Adds (iSave 2) or changes a request and replaces its lines with those staged under SessionID; returns MRowID, RequestID, IsReturn.
+-- Adds (iSave 2) or changes a request and replaces its lines with those staged under SessionID (but the blank one); returns MRowID,
+-- RequestID, IsReturn.
 CREATE PROCEDURE PM_spRequest_Save(IN MRowID VARCHAR(20), IN RequestID VARCHAR(30), IN RequestDate DATE, IN Memo1 VARCHAR(500),
     IN Memo2 VARCHAR(500), IN DepartID VARCHAR(50), IN StaffID VARCHAR(50), IN ProjID VARCHAR(50), IN BranchID VARCHAR(10),
     IN TransID VARCHAR(10), IN DevRequirer VARCHAR(100), IN DevShipper VARCHAR(100), IN DevReceiver VARCHAR(100),
@@ -135,14 +136,15 @@ BEGIN
      WHERE p.MRowID = vID;
     IF EXISTS (SELECT 1 FROM PM_tmpRequestItem t WHERE t.SessionID = SessionID) THEN
         DELETE i FROM PM_tblRequestItem i
-         WHERE i.MRowID = vID AND NOT EXISTS (SELECT 1 FROM PM_tmpRequestItem t WHERE t.SessionID = SessionID AND t.RowID = i.RowID AND t.IsDel = 0);
+         WHERE i.MRowID = vID AND NOT EXISTS (SELECT 1 FROM PM_tmpRequestItem t WHERE t.SessionID = SessionID AND t.RowID = i.RowID AND t.IsDel = 0
+                                                  AND t.ItemID <> '');
         REPLACE INTO PM_tblRequestItem (RowID, MRowID, SOMRowID, MPMRowID, IPMRowID, SODRowID, DevDate, StoreID, ItemID, ColorID,
                SizeID, AbcID, MarginPer, QtyUM1, QtyUM2, QtyUM3, CostUM1, CostAmt, Remark1, Remark2, SignalID, ToolsID, iRow)
         SELECT t.RowID, vID, t.SOMRowID, t.MPMRowID, t.IPMRowID, t.SODRowID, t.DevDate, t.StoreID, t.ItemID, t.ColorID, t.SizeID,
                t.AbcID, t.MarginPer, t.QtyUM1, t.QtyUM2, t.QtyUM3, t.CostUM1, t.CostAmt, t.Remark1, t.Remark2, t.SignalID,
                IFNULL((SELECT o.ToolsID FROM PM_tblRequestItem o WHERE o.RowID = t.RowID), ''), t.iRow
           FROM PM_tmpRequestItem t
-         WHERE t.SessionID = SessionID AND t.IsDel = 0;
+         WHERE t.SessionID = SessionID AND t.IsDel = 0 AND t.ItemID <> '';
         DELETE t FROM PM_tmpRequestItem t WHERE t.SessionID = SessionID;
     END IF;
     SELECT vID AS MRowID, vNo AS RequestID, 1 AS IsReturn;
@@ -176,21 +178,23 @@ BEGIN
     END IF;
 END //
 
--- The lines of request MRowID, or (IsTemp) the lines staged under the SessionID given as MRowID, with the item's units.
+-- The lines of request MRowID, or (IsTemp) the lines staged under the SessionID given as MRowID, with the item's units; a line's
+-- Deadline is its sales order line's (SODRowID) delivery limit, or none (9999-12-31).
 CREATE PROCEDURE PM_spRequestItem_Load(IN UserID VARCHAR(20), IN MRowID VARCHAR(20), IN IsTemp BOOLEAN)
 BEGIN
     SELECT i.RowID, i.MRowID, i.SOMRowID, i.MPMRowID, i.IPMRowID, i.SODRowID, '' AS SOID, '' AS MPID, '' AS IPID, i.DevDate,
            i.StoreID, i.ItemID, c.ItemName1, i.ColorID, i.SizeID, i.AbcID, c.UMID, c.UMID1, c.UMID2, c.UMID3, c.Factor, c.Factor1,
            c.Factor3, c.iDecUM, c.iDecUM1, c.iDecUM2, c.iDecUM3, c.iItem, i.MarginPer, i.QtyUM1, i.QtyUM2, i.QtyUM3, i.QtyUM1 AS QtyUM1RM,
-           i.CostUM1, i.CostAmt, i.Remark1, i.Remark2, i.SignalID, i.ToolsID, i.iRow, '' AS FrameID, 0 AS iLocked, '' AS ViewI3ID
-      FROM PM_tblRequestItem i LEFT JOIN CL_tblItemList c ON c.ItemID = i.ItemID
+           i.CostUM1, i.CostAmt, i.Remark1, i.Remark2, i.SignalID, i.ToolsID, i.iRow, '' AS FrameID, 0 AS iLocked, '' AS ViewI3ID,
+           CAST(IFNULL(l.LtdDate, '9999-12-31') AS DATE) AS Deadline
+      FROM PM_tblRequestItem i LEFT JOIN CL_tblItemList c ON c.ItemID = i.ItemID LEFT JOIN SM_tblOrderItem l ON l.RowID = i.SODRowID
      WHERE NOT IFNULL(IsTemp, 0) AND i.MRowID = MRowID
     UNION ALL
     SELECT t.RowID, t.MRowID, t.SOMRowID, t.MPMRowID, t.IPMRowID, t.SODRowID, '', '', '', t.DevDate, t.StoreID, t.ItemID, c.ItemName1,
            t.ColorID, t.SizeID, t.AbcID, c.UMID, c.UMID1, c.UMID2, c.UMID3, c.Factor, c.Factor1, c.Factor3, c.iDecUM, c.iDecUM1,
            c.iDecUM2, c.iDecUM3, c.iItem, t.MarginPer, t.QtyUM1, t.QtyUM2, t.QtyUM3, t.QtyUM1, t.CostUM1, t.CostAmt, t.Remark1,
-           t.Remark2, t.SignalID, '', t.iRow, '', 0, ''
-      FROM PM_tmpRequestItem t LEFT JOIN CL_tblItemList c ON c.ItemID = t.ItemID
+           t.Remark2, t.SignalID, '', t.iRow, '', 0, '', CAST(IFNULL(l.LtdDate, '9999-12-31') AS DATE)
+      FROM PM_tmpRequestItem t LEFT JOIN CL_tblItemList c ON c.ItemID = t.ItemID LEFT JOIN SM_tblOrderItem l ON l.RowID = t.SODRowID
      WHERE IFNULL(IsTemp, 0) AND t.SessionID = MRowID AND t.IsDel = 0
      ORDER BY iRow;
 END //
@@ -200,12 +204,12 @@ BEGIN
     UPDATE PM_tblRequestItem i SET i.DevDate = DevDate WHERE i.RowID = RowID;
 END //
 
--- The staged lines whose quantity is too small to request (none or less).
+-- The staged lines of an item whose quantity is too small to request (none or less); the blank line is none.
 CREATE PROCEDURE PM_spRequestItem_Limit(IN SessionID VARCHAR(20), IN MRowID VARCHAR(20))
 BEGIN
     SELECT t.RowID, t.ItemID, c.ItemName1, t.ColorID, t.SizeID, c.UMID1, t.QtyUM1
       FROM PM_tmpRequestItem t LEFT JOIN CL_tblItemList c ON c.ItemID = t.ItemID
-     WHERE t.SessionID = SessionID AND t.IsDel = 0 AND t.QtyUM1 <= 0
+     WHERE t.SessionID = SessionID AND t.IsDel = 0 AND t.ItemID <> '' AND t.QtyUM1 <= 0
      ORDER BY t.iRow;
 END //
 

@@ -90,7 +90,7 @@ BEGIN
         'IFNULL(s.DebtAcctID, '''') AS DebtAcctID2, IFNULL(s.DebtID, '''') AS DebtID, IFNULL(s.PaymentID, '''') AS PaymentID, ',
         'IFNULL(s.StaffID, '''') AS StaffID, IFNULL(s.DeliverID, '''') AS DeliverID, IFNULL(s.VatAcctID, '''') AS VatAcctID, ',
         'IFNULL(s.CostAcctID, '''') AS CostAcctID, IFNULL(s.ProjID, '''') AS ProjID, IFNULL(s.JobID, '''') AS JobID, ',
-        'IFNULL(s.CostID, '''') AS CostID, IFNULL(s.IsNoneVat, 0) AS IsNoneVat, IFNULL(s.IsVatCost, 0) AS IsVatCost, ',
+        'IFNULL(s.CostID, '''') AS CostID, IFNULL(s.IsST, 0) AS IsST, IFNULL(s.IsNoneVat, 0) AS IsNoneVat, IFNULL(s.IsVatCost, 0) AS IsVatCost, ',
         'IFNULL(v.DevTruckID, '''') AS DevTruckID, IFNULL(v.DevAddrID, '''') AS DevAddrID, IFNULL(v.DevShipper, '''') AS DevShipper, ',
         'IFNULL(v.DevReceiver, '''') AS DevReceiver, IFNULL(v.DevDriver, '''') AS DevDriver, IFNULL(v.DevTruck, '''') AS DevTruck, ',
         'IFNULL(v.DevAddr, '''') AS DevAddr, IFNULL(v.DevTel, '''') AS DevTel, IFNULL(v.DevWeigh, '''') AS DevWeigh, ',
@@ -117,13 +117,14 @@ BEGIN
     SELECT d.RowID, d.MRowID, IFNULL(b.SOMRowID, '') AS SOMRowID, IFNULL(b.SODRowID, '') AS SODRowID,
            IFNULL(b.IRSRowID, '') AS IRSRowID, IFNULL(b.SIMRowID, '') AS SIMRowID, d.ItemID,
            IFNULL(i.ItemName1, '') AS ItemName1, IFNULL(i.ItemName1, '') AS CellHint, IFNULL(i.iItem, 0) AS iItem,
-           d.ColorID, d.SizeID, d.AbcID, d.LotID, '' AS IdentityID, d.UMID, IFNULL(i.UMID1, '') AS UMID1,
+           d.ColorID, d.SizeID, d.AbcID, d.LotID, '' AS LotNo, '' AS IdentityID, d.UMID, IFNULL(i.UMID1, '') AS UMID1,
            IFNULL(i.UMID2, '') AS UMID2, IFNULL(i.UMID3, '') AS UMID3, IFNULL(i.Factor, 1) AS Factor,
-           IFNULL(i.Factor1, 1) AS Factor1, IFNULL(i.Factor3, 1) AS Factor3, d.QtyUM, d.QtyUM1, d.QtyUM2, d.QtyUM3, d.UnitUM,
+           IFNULL(i.Factor1, 1) AS Factor1, IFNULL(i.Factor3, 1) AS Factor3,
+           IFNULL(i.iDecUM, 0) AS iDecUM, IFNULL(i.iDecUM1, 0) AS iDecUM1, IFNULL(i.iDecUM2, 0) AS iDecUM2, IFNULL(i.iDecUM3, 0) AS iDecUM3, d.QtyUM, d.QtyUM1, d.QtyUM2, d.QtyUM3, d.UnitUM,
            d.OrglAmt, d.BaseAmt, 0 AS PercentDis, 0 AS OrglAmtDis, 0 AS BaseAmtDis, d.OrglAmt AS OrglAmtBefVat,
            d.BaseAmt AS BaseAmtBefVat, d.VatID, d.OrglAmtVat, d.BaseAmtVat, d.OrglAmt + d.OrglAmtVat AS OrglAmtAftVat,
            d.BaseAmt + d.BaseAmtVat AS BaseAmtAftVat, d.StoreID, d.LocalID, '' AS IvmAcctID, '' AS OffAcctID, '' AS SaleAcctID,
-           '' AS DisAcctID, '' AS ProjID, '' AS SignalID, '' AS FrameID, 0 AS CostUM1, 0 AS CostUM2, 0 AS CostAmt,
+           '' AS DisAcctID, '' AS ProjID, '' AS SignalID, '' AS FrameID, 0 AS iLocked, 0 AS IsScale, 0 AS CostUM1, 0 AS CostUM2, 0 AS CostAmt,
            IFNULL(b.Remark1, '') AS Remark1, IFNULL(b.Remark2, '') AS Remark2, IFNULL(b.Label, '') AS Label, d.iRow
       FROM SM_tblDeliveryItem d
       LEFT JOIN SM_tblDeliverySub b ON b.RowID = d.RowID

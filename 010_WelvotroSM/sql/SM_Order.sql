@@ -1,6 +1,6 @@
 -- Sales orders (SO): the header SM_tblOrder (SM_clsOrder.ListSave's fields), its lines SM_tblOrderItem, and the lines a save
--- stages first under its SessionID in SM_tblOrderTmp (SM_spOrderTmp_Save, called by SM_clsOrder and SF_SalesOrder); the
--- header's save (SM_spOrder_Save, SF_spOrder_Save) then takes the staged lines of its MRowID into SM_tblOrderItem.
+-- stages first under its SessionID in SM_tblOrderTmp (SM_spOrderTmp_Save, called by SM_clsOrder and SF_SalesOrder; a new line
+-- gets its RowID there); the header's save (SM_spOrder_Save, SF_spOrder_Save) then takes the staged lines into SM_tblOrderItem.
 
 CREATE TABLE SM_tblOrder (
     MRowID       VARCHAR(20)      NOT NULL PRIMARY KEY,
@@ -99,7 +99,7 @@ BEGIN
     REPLACE INTO SM_tblOrderTmp (SessionID, RowID, MRowID, SOMRowID, SQMRowID, SODRowID, SQDRowID, DevDate, LtdDate, StoreID, ItemID,
         ColorID, SizeID, AbcID, UMID, QtyUM, QtyUM1, QtyUM2, QtyUM3, UnitUM, OrglAmt, BaseAmt, PercentDis, OrglAmtDis, BaseAmtDis,
         OrglAmtBefVat, BaseAmtBefVat, VatID, OrglAmtVat, BaseAmtVat, Margin1, Margin2, Remark1, Remark2, SignalID, IsReserve, Label, iRow)
-    VALUES (SessionID, RowID, IFNULL(MRowID, ''), IFNULL(SOMRowID, ''),
+    VALUES (SessionID, IF(IFNULL(RowID, '') = '', LEFT(REPLACE(UUID(), '-', ''), 20), RowID), IFNULL(MRowID, ''), IFNULL(SOMRowID, ''),
         IFNULL(SQMRowID, ''), IFNULL(SODRowID, ''), IFNULL(SQDRowID, ''), DevDate, LtdDate, IFNULL(StoreID, ''), IFNULL(ItemID, ''),
         IFNULL(ColorID, 'ZZZ'), IFNULL(SizeID, 'ZZZ'), IFNULL(AbcID, 'ZZZ'), IFNULL(UMID, ''), IFNULL(QtyUM, 0), IFNULL(QtyUM1, 0),
         IFNULL(QtyUM2, 0), IFNULL(QtyUM3, 0), IFNULL(UnitUM, 0), IFNULL(OrglAmt, 0), IFNULL(BaseAmt, 0), IFNULL(PercentDis, 0),
@@ -143,17 +143,20 @@ BEGIN
     DEALLOCATE PREPARE SM_stmt;
 END //
 
--- The order's lines (IsTemp: those staged under the session given as MRowID), with the item's name and stock units.
+-- The order's lines (IsTemp: those staged under the session given as MRowID), with the item's name, stock units and decimals;
+-- ViewI3ID is the key MM_spNorm_Stt's ViewF3ID gives (AP_clsNormStatus).
 CREATE PROCEDURE SM_spOrderItem_Load(IN UserID VARCHAR(20), IN MRowID VARCHAR(20), IN IsTemp BOOLEAN)
 BEGIN
     SELECT d.RowID, d.MRowID, d.SOMRowID, d.SQMRowID, d.SODRowID, d.SQDRowID, d.DevDate, d.LtdDate, d.StoreID, d.ItemID,
            IFNULL(i.ItemName1, '') AS ItemName1, IFNULL(i.ItemName1, '') AS CellHint, IFNULL(i.iItem, 0) AS iItem,
            d.ColorID, d.SizeID, d.AbcID, d.UMID, IFNULL(i.UMID1, '') AS UMID1, IFNULL(i.UMID2, '') AS UMID2,
            IFNULL(i.UMID3, '') AS UMID3, IFNULL(i.Factor, 1) AS Factor, IFNULL(i.Factor1, 1) AS Factor1,
-           IFNULL(i.Factor3, 1) AS Factor3, d.QtyUM, d.QtyUM1, d.QtyUM2, d.QtyUM3, d.UnitUM, d.OrglAmt, d.BaseAmt,
+           IFNULL(i.Factor3, 1) AS Factor3, IFNULL(i.iDecUM, 0) AS iDecUM, IFNULL(i.iDecUM1, 0) AS iDecUM1, IFNULL(i.iDecUM2, 0) AS iDecUM2,
+           IFNULL(i.iDecUM3, 0) AS iDecUM3, '' AS FrameID, 0 AS iLocked, d.QtyUM, d.QtyUM1, d.QtyUM2, d.QtyUM3, d.UnitUM, d.OrglAmt, d.BaseAmt,
            d.PercentDis, d.OrglAmtDis, d.BaseAmtDis, d.OrglAmtBefVat, d.BaseAmtBefVat, d.VatID, d.OrglAmtVat, d.BaseAmtVat,
            d.OrglAmtBefVat + d.OrglAmtVat AS OrglAmtAftVat, d.BaseAmtBefVat + d.BaseAmtVat AS BaseAmtAftVat,
-           d.Margin1, d.Margin2, d.Remark1, d.Remark2, d.SignalID, d.IsReserve, d.Label, d.iRow
+           d.Margin1, d.Margin2, d.Remark1, d.Remark2, d.SignalID, d.IsReserve <> 0 AS IsReserve, d.Label, d.iRow,
+           CONCAT(d.ItemID, '|', d.ColorID, '|', d.SizeID) AS ViewI3ID
       FROM (SELECT t.RowID, t.MRowID, t.SOMRowID, t.SQMRowID, t.SODRowID, t.SQDRowID, t.DevDate, t.LtdDate, t.StoreID, t.ItemID,
                    t.ColorID, t.SizeID, t.AbcID, t.UMID, t.QtyUM, t.QtyUM1, t.QtyUM2, t.QtyUM3, t.UnitUM, t.OrglAmt, t.BaseAmt,
                    t.PercentDis, t.OrglAmtDis, t.BaseAmtDis, t.OrglAmtBefVat, t.BaseAmtBefVat, t.VatID, t.OrglAmtVat,
@@ -165,6 +168,12 @@ BEGIN
      ORDER BY d.iRow;
 END //
 
+-- The order of number SOID (SM_clsOrder.ListGet, MM_clsMaster.InfoSO_Get, ...).
+CREATE PROCEDURE SM_spOrder_Get(IN SOID VARCHAR(50))
+BEGIN
+    SELECT o.* FROM SM_tblOrder o WHERE o.OrderID = SOID;
+END //
+
 -- The order's commissions with the receiver's name (IsTmp is 0 from the screen: the saved ones).
 CREATE PROCEDURE SM_spOrderCom_Load(IN MRowID VARCHAR(20), IN IsTmp TINYINT)
 BEGIN
@@ -172,6 +181,100 @@ BEGIN
            c.UnitCom1, c.UnitCom2, c.PerCom, c.BaseAmt, c.ComAmt
       FROM SM_tblOrderCom c LEFT JOIN CL_tblObjectList o ON o.ObjectID = c.ReceiverID
      WHERE c.MRowID = MRowID;
+END //
+
+DELIMITER ;
+
+-- The commissions a save stages under its SessionID (SM_spOrderCom_Save) before SM_spOrder_Save takes them.
+CREATE TABLE SM_tblOrderComTmp LIKE SM_tblOrderCom;
+ALTER TABLE SM_tblOrderComTmp ADD SessionID VARCHAR(20) NOT NULL FIRST, DROP PRIMARY KEY, ADD PRIMARY KEY (SessionID, RowID);
+
+DELIMITER //
+
+CREATE PROCEDURE SM_spOrderCom_Save(IN SessionID VARCHAR(20), IN ReceiverID VARCHAR(50), IN ItemID VARCHAR(50), IN QtyUM1 DECIMAL(18,4),
+    IN QtyUM2 DECIMAL(18,4), IN UnitCom1 DECIMAL(18,4), IN UnitCom2 DECIMAL(18,4), IN PerCom DECIMAL(18,4), IN BaseAmt DECIMAL(18,4),
+    IN ComAmt DECIMAL(18,4))
+BEGIN
+    INSERT INTO SM_tblOrderComTmp (SessionID, RowID, MRowID, ReceiverID, ItemID, QtyUM1, QtyUM2, UnitCom1, UnitCom2, PerCom, BaseAmt, ComAmt)
+    VALUES (SessionID, LEFT(REPLACE(UUID(), '-', ''), 20), '', IFNULL(ReceiverID, ''), IFNULL(ItemID, ''), IFNULL(QtyUM1, 0),
+        IFNULL(QtyUM2, 0), IFNULL(UnitCom1, 0), IFNULL(UnitCom2, 0), IFNULL(PerCom, 0), IFNULL(BaseAmt, 0), IFNULL(ComAmt, 0));
+END //
+
+-- Adds (iSave 2) or changes an order and puts the lines and commissions staged under SessionID in place of its old ones (a blank
+-- line: no item, quantity or amount, is left out); returns MRowID, OrderID, IsReturn. An empty number with IsAutoID gets the
+-- next one on FixedID (AD_spTransCode_Get).
+CREATE PROCEDURE SM_spOrder_Save(IN MRowID VARCHAR(20), IN OrderID VARCHAR(50), IN OrderDate DATETIME, IN Memo1 VARCHAR(250),
+    IN Memo2 VARCHAR(250), IN ObjectID VARCHAR(50), IN DebtObjID VARCHAR(50), IN StaffID VARCHAR(50), IN PaymentID VARCHAR(50),
+    IN BranchID VARCHAR(10), IN TransID VARCHAR(10), IN OrglID VARCHAR(10), IN OrglRate DECIMAL(18,4), IN DeliverID VARCHAR(50),
+    IN DevAddrID VARCHAR(50), IN DevObjectPO VARCHAR(100), IN DevDateCount DATETIME, IN DevDateShip DATETIME, IN DevPortID VARCHAR(50),
+    IN DevShipper VARCHAR(250), IN DevReceiver VARCHAR(250), IN DevDriver VARCHAR(250), IN DevAddr VARCHAR(500), IN DevTel VARCHAR(100),
+    IN DevMobile VARCHAR(100), IN DevRemark VARCHAR(500), IN ContractNo VARCHAR(100), IN IsParent BOOLEAN, IN IsWO BOOLEAN,
+    IN iSOType TINYINT, IN iApp TINYINT, IN CreatorID VARCHAR(20), IN iSave TINYINT, IN FixedID VARCHAR(50), IN LenNo TINYINT,
+    IN IsFront BOOLEAN, IN IsAutoID BOOLEAN, IN SessionID VARCHAR(20))
+BEGIN
+    DECLARE vID VARCHAR(20) DEFAULT IFNULL(MRowID, '');
+    DECLARE vDoc VARCHAR(100) DEFAULT IFNULL(OrderID, '');
+    IF vDoc = '' AND IFNULL(IsAutoID, 0) THEN
+        CALL AD_spTransCode_Get('SM_tblOrder', 'OrderID', TransID, FixedID, IF(IFNULL(LenNo, 0) = 0, 4, LenNo), IsFront, vDoc);
+    END IF;
+    IF vID = '' OR NOT EXISTS (SELECT 1 FROM SM_tblOrder o WHERE o.MRowID = vID) THEN
+        IF vID = '' THEN SET vID = LEFT(REPLACE(UUID(), '-', ''), 20); END IF;
+        INSERT INTO SM_tblOrder (MRowID, CreatorID) VALUES (vID, IFNULL(CreatorID, ''));
+    END IF;
+    UPDATE SM_tblOrder o
+       SET o.OrderID = vDoc, o.OrderDate = OrderDate, o.Memo1 = IFNULL(Memo1, ''), o.Memo2 = IFNULL(Memo2, ''),
+           o.ObjectID = IFNULL(ObjectID, ''), o.DebtObjID = IFNULL(DebtObjID, ''), o.StaffID = IFNULL(StaffID, ''),
+           o.PaymentID = IFNULL(PaymentID, ''), o.BranchID = IFNULL(BranchID, ''), o.TransID = IFNULL(TransID, 'SO'),
+           o.OrglID = IFNULL(OrglID, 'VND'), o.OrglRate = IFNULL(OrglRate, 1), o.DeliverID = IFNULL(DeliverID, ''),
+           o.DevAddrID = IFNULL(DevAddrID, ''), o.DevObjectPO = IFNULL(DevObjectPO, ''), o.DevDateCount = DevDateCount,
+           o.DevDateShip = DevDateShip, o.DevPortID = IFNULL(DevPortID, ''), o.DevShipper = IFNULL(DevShipper, ''),
+           o.DevReceiver = IFNULL(DevReceiver, ''), o.DevDriver = IFNULL(DevDriver, ''), o.DevAddr = IFNULL(DevAddr, ''),
+           o.DevTel = IFNULL(DevTel, ''), o.DevMobile = IFNULL(DevMobile, ''), o.DevRemark = IFNULL(DevRemark, ''),
+           o.ContractNo = IFNULL(ContractNo, ''), o.IsParent = IFNULL(IsParent, 0), o.IsWO = IFNULL(IsWO, 0),
+           o.iSOType = IFNULL(iSOType, 0), o.iApp = IFNULL(iApp, 3)
+     WHERE o.MRowID = vID;
+    DELETE d FROM SM_tblOrderItem d WHERE d.MRowID = vID;
+    INSERT INTO SM_tblOrderItem (RowID, MRowID, SOMRowID, SQMRowID, SODRowID, SQDRowID, DevDate, LtdDate, StoreID, ItemID, ColorID, SizeID,
+           AbcID, UMID, QtyUM, QtyUM1, QtyUM2, QtyUM3, UnitUM, OrglAmt, BaseAmt, PercentDis, OrglAmtDis, BaseAmtDis, OrglAmtBefVat,
+           BaseAmtBefVat, VatID, OrglAmtVat, BaseAmtVat, Margin1, Margin2, Remark1, Remark2, SignalID, IsReserve, Label, iRow)
+    SELECT t.RowID, vID, t.SOMRowID, t.SQMRowID, t.SODRowID, t.SQDRowID, t.DevDate, t.LtdDate, t.StoreID, t.ItemID, t.ColorID, t.SizeID,
+           t.AbcID, t.UMID, t.QtyUM, t.QtyUM1, t.QtyUM2, t.QtyUM3, t.UnitUM, t.OrglAmt, t.BaseAmt, t.PercentDis, t.OrglAmtDis, t.BaseAmtDis,
+           t.OrglAmtBefVat, t.BaseAmtBefVat, t.VatID, t.OrglAmtVat, t.BaseAmtVat, t.Margin1, t.Margin2, t.Remark1, t.Remark2, t.SignalID,
+           t.IsReserve, t.Label, t.iRow
+      FROM SM_tblOrderTmp t
+     WHERE t.SessionID = SessionID AND NOT (t.ItemID = '' AND t.QtyUM = 0 AND t.OrglAmt = 0);
+    DELETE t FROM SM_tblOrderTmp t WHERE t.SessionID = SessionID;
+    DELETE c FROM SM_tblOrderCom c WHERE c.MRowID = vID;
+    INSERT INTO SM_tblOrderCom (RowID, MRowID, ReceiverID, ItemID, QtyUM1, QtyUM2, UnitCom1, UnitCom2, PerCom, BaseAmt, ComAmt)
+    SELECT c.RowID, vID, c.ReceiverID, c.ItemID, c.QtyUM1, c.QtyUM2, c.UnitCom1, c.UnitCom2, c.PerCom, c.BaseAmt, c.ComAmt
+      FROM SM_tblOrderComTmp c WHERE c.SessionID = SessionID;
+    DELETE c FROM SM_tblOrderComTmp c WHERE c.SessionID = SessionID;
+    SELECT vID AS MRowID, vDoc AS OrderID, TRUE AS IsReturn;
+END //
+
+CREATE PROCEDURE SM_spOrder_Del(IN SessionID VARCHAR(20), IN MRowID VARCHAR(20), IN LoginID VARCHAR(20))
+BEGIN
+    DELETE d FROM SM_tblOrderItem d WHERE d.MRowID = MRowID;
+    DELETE c FROM SM_tblOrderCom c WHERE c.MRowID = MRowID;
+    DELETE o FROM SM_tblOrder o WHERE o.MRowID = MRowID;
+END //
+
+-- The staged lines taken from a quotation (SQMRowID) or an order (SOMRowID) of another customer or currency than the order's.
+CREATE PROCEDURE SM_spOrder_Err(IN SessionID VARCHAR(20), IN ObjectID VARCHAR(50), IN OrglID VARCHAR(10))
+BEGIN
+    SELECT t.RowID, t.ItemID, o.OrderID AS EntryID, o.ObjectID, o.OrglID
+      FROM SM_tblOrderTmp t JOIN SM_tblOrder o ON o.MRowID = t.SOMRowID
+     WHERE t.SessionID = SessionID AND (o.ObjectID <> IFNULL(ObjectID, '') OR o.OrglID <> IFNULL(OrglID, ''))
+    UNION ALL
+    SELECT t.RowID, t.ItemID, q.QuoteID, q.ObjectID, q.OrglID
+      FROM SM_tblOrderTmp t JOIN SM_tblQuote q ON q.MRowID = t.SQMRowID
+     WHERE t.SessionID = SessionID AND (q.ObjectID <> IFNULL(ObjectID, '') OR q.OrglID <> IFNULL(OrglID, ''));
+END //
+
+-- The staged lines whose quantity is outside the item's order limits: the catalog (CL_tblItemList) holds no limits yet, so none is.
+CREATE PROCEDURE SM_spOrderItem_Limit(IN SessionID VARCHAR(20), IN MRowID VARCHAR(20))
+BEGIN
+    SELECT t.RowID, t.ItemID, t.QtyUM FROM SM_tblOrderTmp t WHERE t.SessionID = SessionID AND FALSE;
 END //
 
 DELIMITER ;

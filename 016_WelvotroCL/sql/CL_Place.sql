@@ -280,7 +280,7 @@ END //
 
 CREATE PROCEDURE CL_spTruckList_Find(IN `Where` TEXT)
 BEGIN
-    SET @CL_sql = CONCAT('SELECT q.* FROM (SELECT t.* FROM CL_tblTruckList t) q ', CL_fnWhere(`Where`), ' ORDER BY q.TruckID');
+    SET @CL_sql = CONCAT('SELECT T.* FROM (SELECT t.* FROM CL_tblTruckList t) T ', CL_fnWhere(`Where`), ' ORDER BY T.TruckID');
     PREPARE CL_stmt FROM @CL_sql;
     EXECUTE CL_stmt;
     DEALLOCATE PREPARE CL_stmt;

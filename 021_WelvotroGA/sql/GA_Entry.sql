@@ -61,7 +61,7 @@ CREATE TABLE GA_tblEntryDetail (
     InvRank       INT           NOT NULL DEFAULT 0,
     IsImpInv      BOOLEAN       NOT NULL DEFAULT 0,
     CFID          VARCHAR(5)    NOT NULL DEFAULT '',
-    BankRowID     VARCHAR(20)   NOT NULL DEFAULT '',
+    BankRowID     VARCHAR(50)   NOT NULL DEFAULT '',
     PRDRowID      VARCHAR(20)   NOT NULL DEFAULT '',
     PRMRowID      VARCHAR(20)   NOT NULL DEFAULT '',
     iRow          INT           NOT NULL DEFAULT 0,
@@ -85,7 +85,7 @@ CREATE TABLE GA_tblEntryDev (
     DevTel      VARCHAR(100) NOT NULL DEFAULT '',
     DevWeigh    VARCHAR(100) NOT NULL DEFAULT '',
     DevRemark   VARCHAR(500) NOT NULL DEFAULT '',
-    BankRowID   VARCHAR(20)  NOT NULL DEFAULT '',
+    BankRowID   VARCHAR(50)  NOT NULL DEFAULT '',
     Invoice     VARCHAR(250) NOT NULL DEFAULT '',
     InvForm     VARCHAR(50)  NOT NULL DEFAULT '',
     InvSeri     VARCHAR(50)  NOT NULL DEFAULT '',
@@ -196,12 +196,15 @@ CREATE PROCEDURE GA_spEntryDetail_Load(IN MRowID VARCHAR(20), IN IsTemp BOOLEAN)
 BEGIN
     SELECT d.RowID, d.MRowID, d.AccountID, IFNULL(a.AccountName1, '') AS AccountName1, IFNULL(a.iAccount, 9) AS iAccount, d.Debit, d.Credit,
            d.OrglAmt, d.DebtObjID, IFNULL(o.ObjectName1, '') AS DebtObjName, IFNULL(o.Address1, '') AS Address1, IFNULL(o.TaxCode, '') AS TaxCode,
-           d.DebtID, '' AS RefID, d.OrglID, d.OrglRate, d.ProjID, d.JobID, IFNULL(j.JobName1, '') AS JobName1, d.CostID,
+           d.DebtID, IFNULL(l.RefID, '') AS RefID, d.OrglID, d.OrglRate, d.ProjID, d.JobID, IFNULL(j.JobName1, '') AS JobName1, d.CostID,
            IFNULL(c.CostName1, '') AS CostName1, d.Remark1, d.Remark2, d.OffsetID, d.VatID, d.VatAcctID, d.BaseAmtBefVat, d.BaseAmtVat,
            d.BaseAmtBefVat + d.BaseAmtVat AS BaseAmtAftVat, d.InvName, d.InvAddr, d.InvForm, d.InvSeri, d.InvNo, d.InvDate, d.InvCode,
-           d.InvRemark, d.InvMode, d.InvRank, d.IsImpInv, d.CFID, d.BankRowID, d.PRDRowID, d.PRMRowID, d.iRow, 0 AS iLocked
+           d.InvRemark, d.InvMode, d.InvRank, d.IsImpInv, d.CFID, IFNULL(b.BankNo, '') AS BankNo, d.BankRowID, d.PRDRowID, d.PRMRowID, d.iRow,
+           0 AS iLocked
       FROM GA_tblEntryDetail d
       LEFT JOIN CL_tblAccountList a ON a.AccountID = d.AccountID
+      LEFT JOIN DM_tblDebtList l ON l.DebtID = d.DebtID
+      LEFT JOIN CL_tblObjectBank b ON b.MRowID = d.BankRowID
       LEFT JOIN CL_tblObjectList o ON o.ObjectID = d.DebtObjID
       LEFT JOIN CL_tblJobList j ON j.JobID = d.JobID
       LEFT JOIN CL_tblCostList c ON c.CostID = d.CostID
@@ -209,7 +212,8 @@ BEGIN
      ORDER BY d.iRow;
 END //
 
--- Stages one line of a save under SessionID; a new line gets its key here.
+-- Stages one line of a save under SessionID; a new line gets its key here. The blank line the grid keeps last (no account, no
+-- amount, which the screens' checks pass over) is not staged.
 CREATE PROCEDURE GA_spEntryDetail_Save(IN SessionID VARCHAR(20), IN RowID VARCHAR(20), IN MRowID VARCHAR(20), IN AccountID VARCHAR(50),
     IN Debit DECIMAL(18,4), IN Credit DECIMAL(18,4), IN OrglAmt DECIMAL(18,4), IN DebtObjID VARCHAR(50), IN DebtID VARCHAR(50),
     IN OrglID VARCHAR(10), IN OrglRate DECIMAL(18,4), IN ProjID VARCHAR(50), IN JobID VARCHAR(50), IN CostID VARCHAR(50),
@@ -217,20 +221,22 @@ CREATE PROCEDURE GA_spEntryDetail_Save(IN SessionID VARCHAR(20), IN RowID VARCHA
     IN BaseAmtBefVat DECIMAL(18,4), IN BaseAmtVat DECIMAL(18,4), IN InvName VARCHAR(250), IN InvAddr VARCHAR(250),
     IN InvForm VARCHAR(20), IN InvSeri VARCHAR(20), IN InvNo VARCHAR(250), IN InvDate DATE, IN InvCode VARCHAR(20),
     IN InvRemark VARCHAR(250), IN InvMode VARCHAR(50), IN InvRank INT, IN IsImpInv BOOLEAN, IN CFID VARCHAR(5),
-    IN BankRowID VARCHAR(20), IN PRDRowID VARCHAR(20), IN PRMRowID VARCHAR(20), IN iRow INT)
+    IN BankRowID VARCHAR(50), IN PRDRowID VARCHAR(20), IN PRMRowID VARCHAR(20), IN iRow INT)
 BEGIN
     DECLARE vID VARCHAR(20) DEFAULT IFNULL(RowID, '');
     IF vID = '' THEN SET vID = LEFT(REPLACE(UUID(), '-', ''), 20); END IF;
-    REPLACE INTO GA_tblEntryDetail (RowID, MRowID, SessionID, AccountID, Debit, Credit, OrglAmt, DebtObjID, DebtID, OrglID, OrglRate,
-        ProjID, JobID, CostID, Remark1, Remark2, OffsetID, VatID, VatAcctID, BaseAmtBefVat, BaseAmtVat, InvName, InvAddr, InvForm,
-        InvSeri, InvNo, InvDate, InvCode, InvRemark, InvMode, InvRank, IsImpInv, CFID, BankRowID, PRDRowID, PRMRowID, iRow)
-    VALUES (vID, '', SessionID, IFNULL(AccountID, ''), IFNULL(Debit, 0), IFNULL(Credit, 0), IFNULL(OrglAmt, 0), IFNULL(DebtObjID, ''),
-        IFNULL(DebtID, ''), IFNULL(OrglID, 'VND'), IFNULL(OrglRate, 1), IFNULL(ProjID, ''), IFNULL(JobID, ''), IFNULL(CostID, ''),
-        IFNULL(Remark1, ''), IFNULL(Remark2, ''), IFNULL(OffsetID, '1'), IFNULL(VatID, ''), IFNULL(VatAcctID, ''),
-        IFNULL(BaseAmtBefVat, 0), IFNULL(BaseAmtVat, 0), IFNULL(InvName, ''), IFNULL(InvAddr, ''), IFNULL(InvForm, ''),
-        IFNULL(InvSeri, ''), IFNULL(InvNo, ''), InvDate, IFNULL(InvCode, ''), IFNULL(InvRemark, ''), IFNULL(InvMode, ''),
-        IFNULL(InvRank, 0), IFNULL(IsImpInv, 0), IFNULL(CFID, ''), IFNULL(BankRowID, ''), IFNULL(PRDRowID, ''), IFNULL(PRMRowID, ''),
-        IFNULL(iRow, 0));
+    IF IFNULL(AccountID, '') <> '' OR IFNULL(Debit, 0) <> 0 OR IFNULL(Credit, 0) <> 0 THEN
+        REPLACE INTO GA_tblEntryDetail (RowID, MRowID, SessionID, AccountID, Debit, Credit, OrglAmt, DebtObjID, DebtID, OrglID, OrglRate,
+            ProjID, JobID, CostID, Remark1, Remark2, OffsetID, VatID, VatAcctID, BaseAmtBefVat, BaseAmtVat, InvName, InvAddr, InvForm,
+            InvSeri, InvNo, InvDate, InvCode, InvRemark, InvMode, InvRank, IsImpInv, CFID, BankRowID, PRDRowID, PRMRowID, iRow)
+        VALUES (vID, '', SessionID, IFNULL(AccountID, ''), IFNULL(Debit, 0), IFNULL(Credit, 0), IFNULL(OrglAmt, 0), IFNULL(DebtObjID, ''),
+            IFNULL(DebtID, ''), IFNULL(OrglID, 'VND'), IFNULL(OrglRate, 1), IFNULL(ProjID, ''), IFNULL(JobID, ''), IFNULL(CostID, ''),
+            IFNULL(Remark1, ''), IFNULL(Remark2, ''), IFNULL(OffsetID, '1'), IFNULL(VatID, ''), IFNULL(VatAcctID, ''),
+            IFNULL(BaseAmtBefVat, 0), IFNULL(BaseAmtVat, 0), IFNULL(InvName, ''), IFNULL(InvAddr, ''), IFNULL(InvForm, ''),
+            IFNULL(InvSeri, ''), IFNULL(InvNo, ''), InvDate, IFNULL(InvCode, ''), IFNULL(InvRemark, ''), IFNULL(InvMode, ''),
+            IFNULL(InvRank, 0), IFNULL(IsImpInv, 0), IFNULL(CFID, ''), IFNULL(BankRowID, ''), IFNULL(PRDRowID, ''), IFNULL(PRMRowID, ''),
+            IFNULL(iRow, 0));
+    END IF;
 END //
 
 -- Stages the delivery, invoice and customs data of a save under SessionID (GA_clsEntryDev.DevSave).
@@ -257,7 +263,7 @@ END //
 
 -- Links the delivery address, weight and bank row to a saved entry.
 CREATE PROCEDURE GA_spEntryDev_Set(IN TransID VARCHAR(10), IN MRowID VARCHAR(20), IN DevAddrID VARCHAR(50), IN DevWeigh VARCHAR(100),
-    IN BankRowID VARCHAR(20), IN LoginID VARCHAR(20))
+    IN BankRowID VARCHAR(50), IN LoginID VARCHAR(20))
 BEGIN
     INSERT IGNORE INTO GA_tblEntryDev (MRowID, SessionID) VALUES (MRowID, '');
     UPDATE GA_tblEntryDev v

@@ -104,7 +104,8 @@ END //
 CREATE PROCEDURE HR_spEmpList_Find(IN UserID VARCHAR(20), IN MenuID VARCHAR(10), IN IsAllow BOOLEAN, IN `Where` TEXT)
 BEGIN
     CALL HR_spEmpList_OnDate(CURDATE());
-    SET @HR_sql = CONCAT('SELECT E.*, E.IsQuited AS IsLocked FROM HR_tmpEmp E ', IFNULL(`Where`, ''), ' ORDER BY E.EmpID');
+    SET @HR_sql = CONCAT('SELECT E.*, E.IsQuited AS IsLocked, E.BranchID3 AS BranchID, E.DepartID3 AS DepartID FROM HR_tmpEmp E ',
+                         IFNULL(`Where`, ''), ' ORDER BY E.EmpID');
     PREPARE HR_stmt FROM @HR_sql;
     EXECUTE HR_stmt;
     DEALLOCATE PREPARE HR_stmt;

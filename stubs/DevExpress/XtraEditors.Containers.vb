@@ -189,7 +189,17 @@ Namespace DevExpress.XtraEditors
         Private _horizontal As Boolean = True, _position As Integer = 100, _fixed As SplitFixedPanel = SplitFixedPanel.Panel1, _visibility As SplitPanelVisibility
         Public ReadOnly Property Panel1 As New SplitGroupPanel With {.Name = "Panel1"}
         Public ReadOnly Property Panel2 As New SplitGroupPanel With {.Name = "Panel2"}
+        Private _collapsePanel As SplitCollapsePanel
         Public Property CollapsePanel As SplitCollapsePanel
+            Get
+                Return _collapsePanel
+            End Get
+            Set(value As SplitCollapsePanel)
+                Dim wasCollapsed = Collapsed
+                _collapsePanel = value
+                If wasCollapsed Then Collapsed = True
+            End Set
+        End Property
         Public Property IsSplitterFixed As Boolean
         Public Property SplitterBounds As Rectangle
         Public Event SplitterPositionChanged As EventHandler

@@ -248,9 +248,10 @@ Namespace DevExpress.XtraEditors
                 Return CType(MyBase.Properties, RepositoryItemLookUpEditBase)
             End Get
         End Property
-        ''' The row of the current value (a DataRowView for tables), or Nothing.
+        ''' The row of the current value (the DataRow for tables, as the callers declare it), or Nothing.
         Public Function GetSelectedDataRow() As Object
-            Return Properties.GetDataSourceRowByKeyValue(EditValue)
+            Dim row = Properties.GetDataSourceRowByKeyValue(EditValue)
+            Return If(TypeOf row Is DataRowView, CType(row, DataRowView).Row, row)
         End Function
         Public Function GetColumnValue(fieldName As String) As Object
             Return LookUpHelper.FieldOf(GetSelectedDataRow(), fieldName)
@@ -284,7 +285,7 @@ Namespace DevExpress.XtraEditors
             Return _list
         End Function
         Protected Overrides Sub OnPopupShown(content As Control, filter As String)
-            Dim sel = GetSelectedDataRow()
+            Dim sel = Properties.GetDataSourceRowByKeyValue(EditValue)
             If sel IsNot Nothing Then _list.SelectRow(sel)
             _list.SearchBox.Focus()
             If Not String.IsNullOrEmpty(filter) Then

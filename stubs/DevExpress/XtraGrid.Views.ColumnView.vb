@@ -212,6 +212,8 @@ Namespace DevExpress.XtraGrid.Views.Base
             Select Case e.ListChangedType
                 Case ListChangedType.Reset, ListChangedType.ItemAdded, ListChangedType.ItemDeleted
                     If e.ListChangedType = ListChangedType.PropertyDescriptorChanged Then Return
+                    ' A BindingSource given a new table resets: its rows have that table's fields.
+                    If e.ListChangedType = ListChangedType.Reset AndAlso TypeOf m_list Is BindingSource Then m_props = ListBindingHelper.GetListItemProperties(m_list)
                     Dim n As Integer = RowCount
                     If m_focused >= n Then
                         Dim prev As Integer = m_focused
