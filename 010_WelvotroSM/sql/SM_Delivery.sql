@@ -60,22 +60,6 @@ CREATE TABLE SM_tblDeliverySub (
     KEY (MRowID)
 );
 
--- The note's commissions (SM_clsDelivery.ComLoad, the screens' commission grid SIC/STC), as the order's.
-CREATE TABLE SM_tblDeliveryCom (
-    RowID      VARCHAR(20)   NOT NULL PRIMARY KEY,
-    MRowID     VARCHAR(20)   NOT NULL,
-    ReceiverID VARCHAR(50)   NOT NULL DEFAULT '',
-    ItemID     VARCHAR(50)   NOT NULL DEFAULT '',
-    QtyUM1     DECIMAL(18,4) NOT NULL DEFAULT 0,
-    QtyUM2     DECIMAL(18,4) NOT NULL DEFAULT 0,
-    UnitCom1   DECIMAL(18,4) NOT NULL DEFAULT 0,
-    UnitCom2   DECIMAL(18,4) NOT NULL DEFAULT 0,
-    PerCom     DECIMAL(18,4) NOT NULL DEFAULT 0,
-    BaseAmt    DECIMAL(18,4) NOT NULL DEFAULT 0,
-    ComAmt     DECIMAL(18,4) NOT NULL DEFAULT 0,
-    KEY (MRowID)
-);
-
 DELIMITER //
 
 -- The notes of TransID (SM_frmDelivery SI, SM_frmReturn ST; alias G in the screens' Where), with the fields their headers

@@ -126,6 +126,9 @@ CREATE TABLE SM_tblOrderCom (
     KEY (MRowID)
 );
 
+-- The delivery notes' commissions (SM_clsDelivery.ComLoad, the screens' commission grid SIC/STC), as the order's.
+CREATE TABLE SM_tblDeliveryCom LIKE SM_tblOrderCom;
+
 DELIMITER //
 
 -- The order list of SM_frmOrder (alias S in the screen's Where), with the fields its header binds and its lines' totals.
