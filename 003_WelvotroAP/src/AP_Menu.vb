@@ -87,6 +87,7 @@ Public Module AP_Menu
                     Case "YP" : YP.YP_Menu.YP_MenuMdi(allow)
                     Case "WM" : WM.WM_Menu.WM_MenuMdi(allow)
                     Case "EV" : EV.EV_Menu.EV_MenuMdi(allow)
+                    Case "SC" : SC.SC_Menu.SC_MenuMdi(allow)
                 End Select
 
         End Select

@@ -494,6 +494,7 @@ Namespace DevExpress.XtraEditors
 
     Partial Public Class SeparatorControl
         Inherits Control
+        Implements ISupportInitialize
         Public Property LineColor As Color = SystemColors.ControlDark
         Public Property LineOrientation As Orientation
         Public Property LineThickness As Integer = 1
@@ -504,6 +505,10 @@ Namespace DevExpress.XtraEditors
             Using p As New Pen(LineColor, LineThickness)
                 If LineOrientation = Orientation.Horizontal Then e.Graphics.DrawLine(p, 0, Height \ 2, Width, Height \ 2) Else e.Graphics.DrawLine(p, Width \ 2, 0, Width \ 2, Height)
             End Using
+        End Sub
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
         End Sub
     End Class
 

@@ -124,6 +124,7 @@ Namespace DevExpress.XtraEditors
     ''' A list box; Items hold any objects.
     Partial Public Class ListBoxControl
         Inherits ListBox
+        Implements ISupportInitialize
         Public ReadOnly Property Appearance As New AppearanceObject
         Public ReadOnly Property LookAndFeel As New LookAndFeel.UserLookAndFeel(Me)
         Public Property HotTrackItems As Boolean
@@ -131,6 +132,10 @@ Namespace DevExpress.XtraEditors
         Public Sub New()
             IntegralHeight = False
             AddHandler Appearance.Changed, Sub() Appearance.ApplyTo(Me)
+        End Sub
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
         End Sub
     End Class
 

@@ -160,7 +160,7 @@ INSERT INTO AD_tblMenuList (MenuID, MenuName1, ModuleID, ParentID, IsParent, iRo
 ('HAZ4', 'Tính thuế TNCN', 'HA', 'HA_', 0, 22, 1, 1, 1, 1),
 ('SC_', 'SC', 'SC', 'SC_', 1, 0, 1, 1, 1, 1),
 ('SCO', 'Kiểm soát: Hàng ra cổng', 'SC', 'SC_', 0, 1, 1, 1, 1, 1),
-('SCI', 'Kiểm soát: Hàng ra cổng', 'SC', 'SC_', 0, 2, 1, 1, 1, 1),
+('SCI', 'Kiểm soát: Hàng vào cổng', 'SC', 'SC_', 0, 2, 1, 1, 1, 1),
 ('SM_', 'SM', 'SM', 'SM_', 1, 0, 1, 1, 1, 1),
 ('SQ', 'Phiếu báo giá', 'SM', 'SM_', 0, 1, 1, 1, 1, 1),
 ('SO', 'Đơn hàng', 'SM', 'SM_', 0, 2, 1, 1, 1, 1),
