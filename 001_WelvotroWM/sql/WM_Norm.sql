@@ -142,3 +142,53 @@ BEGIN
 END //
 
 DELIMITER ;
+
+DELIMITER //
+
+-- An order's norm lines worked out afresh: each product line (SODRowID) times its product's MM norm (MM_fnNormID; the material's
+-- quantity per product unit plus its loss), priced by the material price lists on the order's date (WM_fnNormCost). The columns
+-- are WM_spNormSO_Load's; the screen then works the second unit and the amount (AP_QtyCalc).
+CREATE PROCEDURE WM_spNormSO_Calc(IN SOMRowID VARCHAR(20))
+BEGIN
+    SELECT 0 AS RowID, d.MRowID AS SOMRowID, d.RowID AS SODRowID, m.MItemID AS ItemID, IFNULL(c.ItemName1, '') AS ItemName1,
+           m.MColorID AS ColorID, m.MSizeID AS SizeID, '' AS AbcID, IFNULL(c.UMID1, '') AS UMID1, IFNULL(c.UMID2, '') AS UMID2,
+           IFNULL(c.iDecUM1, 0) AS iDecUM1, IFNULL(c.iDecUM2, 0) AS iDecUM2, IFNULL(c.IsColor, 0) AS IsColor, IFNULL(c.IsSize, 0) AS IsSize,
+           IFNULL(c.IsAbc, 0) AS IsAbc, IFNULL(c.Factor1, 0) AS Factor1,
+           ROUND(d.QtyUM1 * m.QtyUM1 * (1 + m.LossPer / 100), 4) AS QtyUM1, ROUND(d.QtyUM1 * m.QtyUM2 * (1 + m.LossPer / 100), 4) AS QtyUM2,
+           WM_fnNormCost(m.MItemID, m.MColorID, m.MSizeID, o.BranchID, '', DATE(o.OrderDate)) AS CostUM1, 0.0 AS CostUM2, 0.0 AS CostAmt,
+           d.ItemID AS Remark1, '' AS Remark2, d.iRow * 1000 + m.iRow AS iRow
+      FROM SM_tblOrderItem d JOIN SM_tblOrder o ON o.MRowID = d.MRowID
+      JOIN MM_tblNormM m ON m.MRowID = MM_fnNormID(d.ItemID, d.ColorID, d.SizeID, '')
+      LEFT JOIN CL_tblItemList c ON c.ItemID = m.MItemID
+     WHERE d.MRowID = SOMRowID
+     ORDER BY d.iRow, m.iRow;
+END //
+
+-- An invoice's norm lines worked out afresh: each line's share of its order line's norm (WM_tblNormSO, in proportion to the
+-- quantities, at the order's costs) or, for a line with no order norm, its product's MM norm priced on the invoice's date.
+CREATE PROCEDURE WM_spNormSI_Calc(IN SIMRowID VARCHAR(20))
+BEGIN
+    SELECT 0 AS RowID, d.MRowID AS SIMRowID, IFNULL(b.SOMRowID, '') AS SOMRowID, IFNULL(b.SODRowID, '') AS SODRowID, '' AS DebtID,
+           n.ItemID, IFNULL(c.ItemName1, '') AS ItemName1, n.ColorID, n.SizeID, n.AbcID, IFNULL(c.UMID1, '') AS UMID1,
+           IFNULL(c.UMID2, '') AS UMID2, IFNULL(c.iDecUM1, 0) AS iDecUM1, IFNULL(c.iDecUM2, 0) AS iDecUM2, IFNULL(c.Factor1, 0) AS Factor1,
+           ROUND(n.QtyUM1 * d.QtyUM1 / so.QtyUM1, 4) AS QtyUM1, ROUND(n.QtyUM2 * d.QtyUM1 / so.QtyUM1, 4) AS QtyUM2, n.CostUM1, n.CostUM2,
+           0.0 AS CostAmt, d.ItemID AS Remark1, '' AS Remark2, d.iRow * 1000 + n.iRow AS iRow
+      FROM SM_tblDeliveryItem d JOIN SM_tblDeliverySub b ON b.RowID = d.RowID
+      JOIN SM_tblOrderItem so ON so.RowID = b.SODRowID AND so.QtyUM1 <> 0
+      JOIN WM_tblNormSO n ON n.SODRowID = b.SODRowID
+      LEFT JOIN CL_tblItemList c ON c.ItemID = n.ItemID
+     WHERE d.MRowID = SIMRowID
+    UNION ALL
+    SELECT 0, d.MRowID, IFNULL(b.SOMRowID, ''), IFNULL(b.SODRowID, ''), '', m.MItemID, IFNULL(c.ItemName1, ''), m.MColorID, m.MSizeID, '',
+           IFNULL(c.UMID1, ''), IFNULL(c.UMID2, ''), IFNULL(c.iDecUM1, 0), IFNULL(c.iDecUM2, 0), IFNULL(c.Factor1, 0),
+           ROUND(d.QtyUM1 * m.QtyUM1 * (1 + m.LossPer / 100), 4), ROUND(d.QtyUM1 * m.QtyUM2 * (1 + m.LossPer / 100), 4),
+           WM_fnNormCost(m.MItemID, m.MColorID, m.MSizeID, e.BranchID, '', e.DocumentDate), 0.0, 0.0, d.ItemID, '', d.iRow * 1000 + m.iRow
+      FROM SM_tblDeliveryItem d JOIN GA_tblEntry e ON e.MRowID = d.MRowID
+      LEFT JOIN SM_tblDeliverySub b ON b.RowID = d.RowID
+      JOIN MM_tblNormM m ON m.MRowID = MM_fnNormID(d.ItemID, d.ColorID, d.SizeID, '')
+      LEFT JOIN CL_tblItemList c ON c.ItemID = m.MItemID
+     WHERE d.MRowID = SIMRowID AND NOT EXISTS (SELECT 1 FROM WM_tblNormSO x WHERE x.SODRowID = IFNULL(b.SODRowID, '') AND x.SODRowID <> '')
+     ORDER BY iRow;
+END //
+
+DELIMITER ;

@@ -149,3 +149,76 @@ BEGIN
 END //
 
 DELIMITER ;
+
+-- WMZ1's staged new costs: one row a norm line (RowID of WM_tblNormSO for SO, of WM_tblNormSI otherwise) under a save's SessionID.
+CREATE TABLE WM_tblNormCostReset (
+    SessionID VARCHAR(20)   NOT NULL,
+    TransID   VARCHAR(10)   NOT NULL DEFAULT '',
+    RowID     INT           NOT NULL,
+    CostUM1   DECIMAL(18,4) NOT NULL DEFAULT 0,
+    CostAmt   DECIMAL(18,4) NOT NULL DEFAULT 0,
+    PRIMARY KEY (SessionID, TransID, RowID)
+);
+
+DELIMITER //
+
+-- A material's price on a date: the open price lists whose dates hold it, for every branch or (IsBranch) the list's own, that name
+-- the vendor pObjectID or no vendor (pObjectID '': any list); the line of the material's own colour and size before the all-colour
+-- or all-size one, then the latest list.
+CREATE FUNCTION WM_fnNormCost(pItemID VARCHAR(50), pColorID VARCHAR(50), pSizeID VARCHAR(50), pBranchID VARCHAR(10),
+    pObjectID VARCHAR(50), pDate DATE) RETURNS DECIMAL(18,4)
+    READS SQL DATA
+BEGIN
+    RETURN IFNULL((SELECT i.CostUM1 FROM WM_tblNormCostItem i JOIN WM_tblNormCost p ON p.MRowID = i.MRowID
+         WHERE i.ItemID = pItemID AND i.ColorID IN (IFNULL(pColorID, ''), '') AND i.SizeID IN (IFNULL(pSizeID, ''), '')
+           AND p.iClosed = 0 AND pDate BETWEEN IFNULL(p.Date1, pDate) AND IFNULL(p.Date2, pDate)
+           AND (p.IsBranch = 0 OR p.BranchID = pBranchID)
+           AND (IFNULL(pObjectID, '') = '' OR EXISTS (SELECT 1 FROM WM_tblNormCostObj o WHERE o.MRowID = p.MRowID AND o.ObjectID = pObjectID)
+                OR NOT EXISTS (SELECT 1 FROM WM_tblNormCostObj o WHERE o.MRowID = p.MRowID))
+         ORDER BY i.ColorID DESC, i.SizeID DESC, p.Date1 DESC, p.CreatedDate DESC LIMIT 1), 0);
+END //
+
+-- The norm lines of the period's documents of a kind (SO: orders' WM_tblNormSO; SI, ST...: invoices' WM_tblNormSI) in the branch,
+-- each with its cost now (CostUM1W) and the cost of vendor ObjectID's price lists on the document's date (CostUM1, 0: none).
+CREATE PROCEDURE WM_spNormCostReset_Get(IN TransID VARCHAR(10), IN PeriodID VARCHAR(20), IN BranchID VARCHAR(10), IN ObjectID VARCHAR(50))
+BEGIN
+    SELECT q.*, WM_fnNormCost(q.ItemID, q.ColorID, q.SizeID, q.BranchID, ObjectID, q.DocumentDate) AS CostUM1,
+           IFNULL(c.ItemName1, '') AS ItemName1, IFNULL(c.UMID1, '') AS UMID1, IFNULL(c.UMID2, '') AS UMID2
+      FROM (SELECT n.RowID, o.OrderID AS DocumentID, DATE(o.OrderDate) AS DocumentDate, o.ObjectID, o.BranchID, n.ItemID, n.ColorID,
+                   n.SizeID, n.QtyUM1, n.QtyUM2, n.CostUM1 AS CostUM1W, n.CostUM2, n.CostAmt
+              FROM WM_tblNormSO n JOIN SM_tblOrder o ON o.MRowID = n.SOMRowID
+             WHERE TransID = 'SO'
+            UNION ALL
+            SELECT n.RowID, e.DocumentID, e.DocumentDate, e.ObjectID, e.BranchID, n.ItemID, n.ColorID, n.SizeID, n.QtyUM1, n.QtyUM2,
+                   n.CostUM1, n.CostUM2, n.CostAmt
+              FROM WM_tblNormSI n JOIN GA_tblEntry e ON e.MRowID = n.SIMRowID
+             WHERE TransID <> 'SO' AND e.TransID = TransID) q
+      JOIN AD_tblPeriodList d ON d.PeriodID = PeriodID AND q.DocumentDate BETWEEN d.Date1 AND d.Date2
+      LEFT JOIN CL_tblItemList c ON c.ItemID = q.ItemID
+     WHERE q.BranchID = BranchID
+     ORDER BY q.DocumentDate, q.DocumentID, q.RowID;
+END //
+
+CREATE PROCEDURE WM_spNormCostReset_Save(IN SessionID VARCHAR(20), IN TransID VARCHAR(10), IN RowID INT, IN CostUM1 DECIMAL(18,4),
+    IN CostAmt DECIMAL(18,4))
+BEGIN
+    REPLACE INTO WM_tblNormCostReset (SessionID, TransID, RowID, CostUM1, CostAmt)
+    VALUES (SessionID, TransID, RowID, IFNULL(CostUM1, 0), IFNULL(CostAmt, 0));
+END //
+
+-- Puts the staged costs on their norm lines (the second unit's cost follows the amount) and drops the staging.
+CREATE PROCEDURE WM_spNormCostReset_Set(IN SessionID VARCHAR(20), IN TransID VARCHAR(10), IN PeriodID VARCHAR(20))
+BEGIN
+    IF TransID = 'SO' THEN
+        UPDATE WM_tblNormSO n JOIN WM_tblNormCostReset r ON r.RowID = n.RowID AND r.SessionID = SessionID AND r.TransID = TransID
+           SET n.CostUM1 = r.CostUM1, n.CostAmt = r.CostAmt,
+               n.CostUM2 = CASE WHEN n.QtyUM2 = 0 THEN n.CostUM2 ELSE ROUND(r.CostAmt / n.QtyUM2, 4) END;
+    ELSE
+        UPDATE WM_tblNormSI n JOIN WM_tblNormCostReset r ON r.RowID = n.RowID AND r.SessionID = SessionID AND r.TransID = TransID
+           SET n.CostUM1 = r.CostUM1, n.CostAmt = r.CostAmt,
+               n.CostUM2 = CASE WHEN n.QtyUM2 = 0 THEN n.CostUM2 ELSE ROUND(r.CostAmt / n.QtyUM2, 4) END;
+    END IF;
+    DELETE r FROM WM_tblNormCostReset r WHERE r.SessionID = SessionID;
+END //
+
+DELIMITER ;

@@ -4,12 +4,14 @@ Imports Welvotro.AP
 Imports Welvotro.CL
 Imports Welvotro.FR
 Imports Welvotro.Libs
+' WM_frmNormCost (the material price list) is this screen on its own data class and controls.
+<Assembly: Runtime.CompilerServices.InternalsVisibleTo("Welvotro.WM")>
 
 Public Class OM_frmOutsidePrice
 
 #Region "Khai bao bien"
 
-    Private Property List As New OM_clsOutsidePrice
+    Protected Property List As Object = New OM_clsOutsidePrice
 
 #End Region
 
@@ -86,7 +88,7 @@ Public Class OM_frmOutsidePrice
 
     End Sub
 
-    Private Sub DataBind()
+    Protected Overridable Sub DataBind()
         ' Bindding Textboxs
         txtMRowID.DataBindings.Add(New Binding("Text", List.ListBind, "MRowID", True))
         txtPriceID.DataBindings.Add(New Binding("Text", List.ListBind, "PriceID", True))
@@ -127,7 +129,7 @@ Public Class OM_frmOutsidePrice
         End With
     End Sub
 
-    Private Function BefSave(_Step As Byte) As Boolean
+    Protected Function BefSave(_Step As Byte) As Boolean
         BefSave = False
         JS_Common.JS_ErrorPro.Clear()
         List.ListWrite()
@@ -167,7 +169,7 @@ Public Class OM_frmOutsidePrice
 #Region "Detail - Danh sach mat hang"
     ' Danh sach mat hang
 
-    Private Sub GridItem()
+    Protected Overridable Sub GridItem()
         dgcItem.Dock = DockStyle.Fill
         With New JS_GridLayout
             ' The "I" and "O" suffixes keep each detail grid's layout apart from the list's layout
@@ -230,7 +232,7 @@ Public Class OM_frmOutsidePrice
 
     End Sub
 
-    Private Sub ItemAddRow(Optional _Step As Byte = 0)
+    Protected Sub ItemAddRow(Optional _Step As Byte = 0)
         If iStatus <= 1 Then
             Exit Sub
         End If
@@ -253,7 +255,7 @@ L_ItemNew:
         List.ItemNew()
     End Sub
 
-    Private Function IsCheckDetail() As Boolean
+    Protected Overridable Function IsCheckDetail() As Boolean
         IsCheckDetail = True
         dgvItem.ErrorReset()
         dgvObj.ErrorReset()
@@ -348,7 +350,7 @@ L_ItemNew:
 
 #Region "Event grid"
 #Region "detail MAT HANG"
-    Private Sub dgvItem_CellValueChanged(sender As Object, e As DevExpress.XtraGrid.Views.Base.CellValueChangedEventArgs) Handles dgvItem.CellValueChanged
+    Protected Overridable Sub dgvItem_CellValueChanged(sender As Object, e As DevExpress.XtraGrid.Views.Base.CellValueChangedEventArgs) Handles dgvItem.CellValueChanged
         If iStatus <= 1 Then
             Exit Sub
         End If
