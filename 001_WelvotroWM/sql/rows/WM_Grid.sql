@@ -1,7 +1,8 @@
 -- WM's screens: the material price list WMU (find bar, list, materials WMUI, vendors WMUO; WM_spNormCost_Find and the
 -- _Load procedures' columns), its repricing WMZ1 (WM_spNormCostReset_Get), and the norm lines of an order (WO) and an
 -- invoice (WI) that SM's screens open, with the lines WOIC that hold no material (WM_spNormTmp_Chk).
--- ColEditor 10 is a search box the screen fills with its list.
+-- ColEditor 10 is a search box the screen fills with its list. The reports' order picker lists the sales orders (SO).
+INSERT IGNORE INTO CL_tblIDMap (CLID, TblName, KeyName, NameCol) VALUES ('SO', 'SM_tblOrder', 'OrderID', 'Memo1');
 INSERT INTO AP_tblFindBar (FindID, DataFind, DataField, DataType, DataCaption1, DataCaption2, DataFunc, iRow) VALUES
 ('WMU', 'MatrixID', 'MatrixID', 4, N'Số bảng giá', 'Price list', 'Like', 1), ('WMU', 'Date1', 'Date1', 3, N'Từ ngày', 'From', '>=', 2),
 ('WMU', 'Date2', 'Date2', 3, N'Đến ngày', 'To', '>=', 3), ('WMU', 'BranchID', 'BranchID', 4, N'Đơn vị', 'Branch', 'Like', 4),
@@ -34,11 +35,11 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('WOI', 'UMID1', 'UMID1', N'ĐVT 1', 50, 4, 0, '', 6, 0, 0, 1), ('WOI', 'QtyUM1', 'QtyUM1', N'Số lượng 1', 90, 2, 2, 'N2', 7, 1, 1, 1),
 ('WOI', 'UMID2', 'UMID2', N'ĐVT 2', 50, 4, 0, '', 8, 0, 0, 1), ('WOI', 'QtyUM2', 'QtyUM2', N'Số lượng 2', 90, 2, 2, 'N2', 9, 1, 1, 1),
 ('WOI', 'CostUM1', 'CostUM1', N'Giá 1', 90, 2, 2, 'N2', 10, 0, 1, 1), ('WOI', 'CostAmt', 'CostAmt', N'Thành tiền', 110, 2, 2, 'N0', 11, 1, 1, 1),
-('WOI', 'Remark1', 'Remark1', N'Ghi chú', 150, 4, 0, '', 12, 0, 1, 1),
+('WOI', 'Remark1', 'Remark1', N'Sản phẩm', 120, 4, 0, '', 12, 0, 0, 1),
 ('WII', 'SODRowID', 'SODRowID', 'SODRowID', 80, 4, 0, '', 0, 0, 0, 0), ('WII', 'ItemID', 'ItemID', N'Nguyên liệu', 120, 4, 0, '', 1, 0, 0, 1),
 ('WII', 'ItemName1', 'ItemName1', N'Tên nguyên liệu', 200, 4, 0, '', 2, 0, 0, 1), ('WII', 'ColorID', 'ColorID', N'Màu', 50, 4, 0, '', 3, 0, 0, 1),
 ('WII', 'SizeID', 'SizeID', N'Cỡ', 50, 4, 0, '', 4, 0, 0, 1), ('WII', 'UMID1', 'UMID1', N'ĐVT 1', 50, 4, 0, '', 5, 0, 0, 1),
 ('WII', 'QtyUM1', 'QtyUM1', N'Số lượng 1', 90, 2, 2, 'N2', 6, 1, 1, 1), ('WII', 'UMID2', 'UMID2', N'ĐVT 2', 50, 4, 0, '', 7, 0, 0, 1),
 ('WII', 'QtyUM2', 'QtyUM2', N'Số lượng 2', 90, 2, 2, 'N2', 8, 1, 1, 1), ('WII', 'CostUM1', 'CostUM1', N'Giá 1', 90, 2, 2, 'N2', 9, 0, 1, 1),
-('WII', 'CostAmt', 'CostAmt', N'Thành tiền', 110, 2, 2, 'N0', 10, 1, 1, 1), ('WII', 'Remark1', 'Remark1', N'Ghi chú', 150, 4, 0, '', 11, 0, 1, 1),
+('WII', 'CostAmt', 'CostAmt', N'Thành tiền', 110, 2, 2, 'N0', 10, 1, 1, 1), ('WII', 'Remark1', 'Remark1', N'Sản phẩm', 120, 4, 0, '', 11, 0, 0, 1),
 ('WOIC', 'SODRowID', 'SODRowID', N'Dòng đơn hàng', 120, 4, 0, '', 0, 0, 0, 1), ('WOIC', 'iLines', 'iLines', N'Số dòng', 70, 1, 0, '', 1, 0, 0, 1);
