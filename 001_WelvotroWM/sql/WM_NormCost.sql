@@ -94,8 +94,11 @@ END //
 CREATE PROCEDURE WM_spNormCostItem_Save(IN SessionID VARCHAR(20), IN ItemID VARCHAR(50), IN ColorID VARCHAR(50), IN SizeID VARCHAR(50),
     IN CostUM1 DECIMAL(18,4))
 BEGIN
-    INSERT INTO WM_tblNormCostItem (SessionID, ItemID, ColorID, SizeID, CostUM1)
-    VALUES (SessionID, IFNULL(ItemID, ''), IFNULL(ColorID, ''), IFNULL(SizeID, ''), IFNULL(CostUM1, 0));
+    -- The blank line that the grid keeps at its end for entry is not kept.
+    IF IFNULL(ItemID, '') <> '' THEN
+        INSERT INTO WM_tblNormCostItem (SessionID, ItemID, ColorID, SizeID, CostUM1)
+        VALUES (SessionID, ItemID, IFNULL(ColorID, ''), IFNULL(SizeID, ''), IFNULL(CostUM1, 0));
+    END IF;
 END //
 
 CREATE PROCEDURE WM_spNormCostObj_Load(IN MRowID VARCHAR(20), IN IsTemp BOOLEAN)
@@ -109,7 +112,7 @@ END //
 
 CREATE PROCEDURE WM_spNormCostObj_Save(IN SessionID VARCHAR(20), IN ObjectID VARCHAR(50))
 BEGIN
-    INSERT INTO WM_tblNormCostObj (SessionID, ObjectID) VALUES (SessionID, IFNULL(ObjectID, ''));
+    IF IFNULL(ObjectID, '') <> '' THEN INSERT INTO WM_tblNormCostObj (SessionID, ObjectID) VALUES (SessionID, ObjectID); END IF;
 END //
 
 -- The lines of the Excel sheet that AP_ImportExcel saved as z<OutputName>_WM_tmpNormCostItem.

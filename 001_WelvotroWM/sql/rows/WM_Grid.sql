@@ -2,6 +2,8 @@
 -- _Load procedures' columns), its repricing WMZ1 (WM_spNormCostReset_Get), and the norm lines of an order (WO) and an
 -- invoice (WI) that SM's screens open, with the lines WOIC that hold no material (WM_spNormTmp_Chk).
 -- ColEditor 10 is a search box the screen fills with its list. The reports' order picker lists the sales orders (SO).
+-- The price lists' 'applies to' list (ApplyID; M01, the one code that a new list takes: the vendors listed on it), shared with OM's.
+INSERT IGNORE INTO AP_tblSystemList (FilterID, CodeID, CodeName1, CodeName2, iRow) VALUES ('ApplyID', 'M01', N'Nhà cung cấp trong danh sách', 'Listed vendors', 1);
 INSERT IGNORE INTO CL_tblIDMap (CLID, TblName, KeyName, NameCol) VALUES ('SO', 'SM_tblOrder', 'OrderID', 'Memo1');
 INSERT INTO AP_tblFindBar (FindID, DataFind, DataField, DataType, DataCaption1, DataCaption2, DataFunc, iRow) VALUES
 ('WMU', 'MatrixID', 'MatrixID', 4, N'Số bảng giá', 'Price list', 'Like', 1), ('WMU', 'Date1', 'Date1', 3, N'Từ ngày', 'From', '>=', 2),
