@@ -27,15 +27,17 @@ Public Class WMTests
 
     Private Shared Sub Clear()
         Exec("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, IsVendor, IsCustomer) VALUES ('" & Vendor & "', 'NCC thử', 1, 0), ('T9WC', 'Khách thử', 0, 1)")
-        Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1, UMID, UMID1, UMID2, Factor, Factor1, iItem) VALUES ('" & Product &
-             "', 'Áo thử', 'CAI', 'CAI', 'CAI', 1, 1, 7), ('" & Material & "', 'Vải thử', 'M', 'M', 'KG', 1, 0.5, 2), ('T9WN', 'Chỉ thử', 'M', 'M', 'M', 1, 1, 2)")
+        Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1, UMID, UMID1, UMID2, Factor, Factor1, iItem, iDecUM1) VALUES ('" & Product &
+             "', 'Áo thử', 'CAI', 'CAI', 'CAI', 1, 1, 7, 0), ('" & Material & "', 'Vải thử', 'M', 'M', 'KG', 1, 0.5, 2, 2), ('T9WN', 'Chỉ thử', 'M', 'M', 'M', 1, 1, 2, 2)")
         Exec("INSERT IGNORE INTO MM_tblNorm (MRowID, FItemID, iApp) VALUES ('T9WN', '" & Product & "', 3)")
         Exec("INSERT IGNORE INTO MM_tblNormM (RowID, MRowID, MItemID, QtyUM1, LossPer) VALUES ('T9WNM', 'T9WN', '" & Material & "', 2, 10)")
         Exec("DELETE FROM WM_tblNormCostItem WHERE MRowID IN (SELECT MRowID FROM WM_tblNormCost WHERE MatrixID LIKE 'T9%')")
         Exec("DELETE FROM WM_tblNormCostObj WHERE MRowID IN (SELECT MRowID FROM WM_tblNormCost WHERE MatrixID LIKE 'T9%')")
         Exec("DELETE FROM WM_tblNormCost WHERE MatrixID LIKE 'T9%'")
         Exec("DELETE FROM WM_tblNormSO WHERE SOMRowID = '" & Order & "'")
-        Exec("DELETE FROM WM_tblNormSI WHERE SIMRowID = 'T9WS'")
+        For Each t In {"WM_tblNormSI WHERE SIMRowID", "GA_tblEntry WHERE MRowID", "SM_tblDeliveryItem WHERE MRowID", "SM_tblDeliverySub WHERE MRowID"}
+            Exec("DELETE FROM " & t & " = 'T9WS'")
+        Next
         Exec("DELETE FROM SM_tblOrder WHERE MRowID = '" & Order & "'")
         Exec("DELETE FROM SM_tblOrderItem WHERE MRowID = '" & Order & "'")
         Exec("INSERT INTO SM_tblOrder (MRowID, OrderID, OrderDate, ObjectID, BranchID) VALUES ('" & Order & "', 'T9WO-1', CURDATE(), 'T9WC', '" & JS_BranchID & "')")
@@ -48,6 +50,13 @@ Public Class WMTests
         Exec("INSERT INTO WM_tblNormCost (MRowID, MatrixID, BranchID, IsBranch, Date1, Date2) VALUES ('" & id & "', '" & id & "', '" & branchID & "', " & isBranch & ", CURDATE() - INTERVAL 1 DAY, CURDATE() + INTERVAL 1 DAY)")
         Exec("INSERT INTO WM_tblNormCostItem (MRowID, ItemID, CostUM1) VALUES ('" & id & "', '" & item & "', " & cost & ")")
         If objectID <> "" Then Exec("INSERT INTO WM_tblNormCostObj (MRowID, ObjectID) VALUES ('" & id & "', '" & objectID & "')")
+    End Sub
+
+    ' A delivery note T9WS of 4 of the order's 10 products (line T9WSD) and 1 more sold without the order (T9WSE).
+    Private Shared Sub Invoice()
+        Exec("INSERT INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, ObjectID, BranchID, TransID) VALUES ('T9WS', 'T9WS-1', CURDATE(), 'T9WC', '" & JS_BranchID & "', 'SI')")
+        Exec("INSERT INTO SM_tblDeliveryItem (RowID, MRowID, ItemID, QtyUM1, iRow) VALUES ('T9WSD', 'T9WS', '" & Product & "', 4, 1), ('T9WSE', 'T9WS', '" & Product & "', 1, 2)")
+        Exec("INSERT INTO SM_tblDeliverySub (RowID, MRowID, SOMRowID, SODRowID) VALUES ('T9WSD', 'T9WS', '" & Order & "', 'T9WOD')")
     End Sub
 
     Private Shared Sub Invoke(target As Object, method As String, ParamArray args As Object())
@@ -122,6 +131,27 @@ Public Class WMTests
         screen.Dispose()
     End Sub
 
+    ' The invoice's norm: the order line's share of the order's norm (4/10 of 22 m at the order's 5) and, for the line sold
+    ' without the order, the product's own norm at the price list's 7 (2.2 m); the voucher it goes on is kept.
+    <Fact>
+    Public Sub NormSI_CalculatedFromTheOrdersNormOrTheProductsIsSavedForTheInvoice()
+        Clear()
+        Invoice()
+        PriceList("T9L1", "", JS_BranchID, 0, Material, 7D)
+        Exec("INSERT INTO WM_tblNormSO (SOMRowID, SODRowID, ItemID, QtyUM1, CostUM1, CostAmt) VALUES ('" & Order & "', 'T9WOD', '" & Material & "', 22, 5, 110)")
+        Dim screen As New Welvotro.WM.WM_frmNormSI With {.SIMRowID = "T9WS", .SIID = "T9WS-1", .SIDate = Today, .BranchID = JS_BranchID, .iData = 1,
+            .DebtID = "T9WD", .RefID = "T9WS-1", .DebtObjID = "T9WC", .ObjectName = "Khách thử",
+            .MenuAllow = New JS_MenuAllow With {.MenuID = "WI", .IsEdit = True, .IsAdd = True}}
+        screen.Show()
+        Application.DoEvents()
+        Session.Press(screen, "btnEdit")
+        Session.Press(screen, "btnTool")
+        Session.Press(screen, "btnNorm")
+        Save(screen)
+        Assert.Equal({"T9WD T9WOD 8.8 44", "T9WD  2.2 15"}, Rows("SELECT CONCAT(DebtID, ' ', SODRowID, ' ', ROUND(QtyUM1, 1), ' ', ROUND(CostAmt)) FROM WM_tblNormSI WHERE SIMRowID = 'T9WS' ORDER BY iRow"))
+        screen.Dispose()
+    End Sub
+
     ' The vendor's list reprices the order's material; the thread, priced only by another vendor's list and by another branch's
     ' own list, keeps its cost.
     <Fact>
@@ -146,7 +176,7 @@ Public Class WMTests
     Public Sub CompareM_GridShowsTheOrdersNormBesideTheInvoicedNorm()
         Clear()
         Exec("INSERT INTO WM_tblNormSO (SOMRowID, SODRowID, ItemID, QtyUM1, CostUM1, CostAmt) VALUES ('" & Order & "', 'T9WOD', '" & Material & "', 22, 5, 110)")
-        Exec("INSERT IGNORE INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, ObjectID, BranchID, TransID) VALUES ('T9WS', 'T9WS-1', CURDATE(), 'T9WC', '" & JS_BranchID & "', 'SI')")
+        Invoice()
         Exec("INSERT INTO WM_tblNormSI (SIMRowID, SOMRowID, SODRowID, ItemID, QtyUM1, CostUM1, CostAmt) VALUES ('T9WS', '" & Order & "', 'T9WOD', '" & Material & "', 8.8, 5, 44)")
         Dim screen = Session.Open("WM18")
         Session.Press(screen, "btnGrid")
