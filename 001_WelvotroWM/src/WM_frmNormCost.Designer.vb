@@ -27,10 +27,8 @@ Partial Class WM_frmNormCost
         Me.btnExcel2.DropDownArrowStyle = DevExpress.XtraEditors.DropDownArrowStyle.Show
         Me.btnExcel2.ImageOptions.Image = My.Resources.Resources.Excel
         Me.btnExcel2.IsCanEdit = False
-        Me.btnExcel2.Location = New System.Drawing.Point(14, 83)
         Me.btnExcel2.MenuStrip = Nothing
         Me.btnExcel2.Name = "btnExcel2"
-        Me.btnExcel2.Size = New System.Drawing.Size(173, 23)
         Me.btnExcel2.TabIndex = 2
         Me.btnExcel2.Text = "Nhận đối tượng từ Excel"
         '
@@ -38,7 +36,6 @@ Partial Class WM_frmNormCost
         '
         Me.chkIsBranch.EnterMoveNextControl = True
         Me.chkIsBranch.IsCanEdit = True
-        Me.chkIsBranch.Location = New System.Drawing.Point(737, 10)
         Me.chkIsBranch.Name = "chkIsBranch"
         Me.chkIsBranch.Properties.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.chkIsBranch.Properties.Appearance.Options.UseFont = True

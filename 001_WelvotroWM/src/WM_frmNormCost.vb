@@ -13,6 +13,9 @@ Public Class WM_frmNormCost
 
     Public Sub New()
         InitializeComponent()
+        ' The two added controls sit beside OM's, as they were laid out (scaled) by OM's designer.
+        chkIsBranch.Location = New Point(cmbBranchID.Right + 6, cmbBranchID.Top)
+        btnExcel2.Bounds = New Rectangle(btnMulti.Left, btnMulti.Bottom + btnMulti.Top - btnExcel.Bottom, btnMulti.Width, btnMulti.Height)
         List = New WM_clsNormCost
     End Sub
 
