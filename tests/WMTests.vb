@@ -84,7 +84,7 @@ Public Class WMTests
     End Sub
 
     <Fact>
-    Public Sub NormCost_SavesThePriceListWithItsMaterialAndVendorAndItComesBackOnReopen()
+    Public Sub NormCost_SavesThePriceListWithItsMaterialAndVendorAndItComesBackOnReopenAndPrinted()
         Clear()
         Dim screen = NewPriceList(7D)
         Dim vendors = Session.Find(Of GridView)(screen, "dgvObj")
@@ -102,6 +102,19 @@ Public Class WMTests
         Dim items = Session.Find(Of GridView)(reopened, "dgvItem")
         Assert.Equal("Vải thử 7 14", items.GetRowCellValue(0, "ItemName1") & " " & CDec(items.GetRowCellValue(0, "CostUM1")).ToString("0.##") & " " &
                      CDec(items.GetRowCellValue(0, "CostUM2")).ToString("0.##"))
+        Session.Press(reopened, "btnPrint")
+        Application.DoEvents()
+        Dim preview = Application.OpenForms.OfType(Of Welvotro.FR.FR_frmMaster).Last()
+        Dim texts As New List(Of String)
+        Dim walk As Action(Of Control) = Sub(c)
+                                             If TypeOf c Is DataGridView Then texts.AddRange(CType(c, DataGridView).Rows.Cast(Of DataGridViewRow).SelectMany(Function(r) r.Cells.Cast(Of DataGridViewCell).Select(Function(x) CStr(If(x.FormattedValue, "")))))
+                                             If TypeOf c Is Label Then texts.Add(c.Text)
+                                             For Each child As Control In c.Controls
+                                                 walk(child)
+                                             Next
+                                         End Sub
+        walk(preview)
+        Assert.Contains("Vải thử", String.Join(" ", texts))
     End Sub
 
     <Fact>
