@@ -184,17 +184,26 @@ Public Class WMTests
         Assert.Equal({Material & " 7 154 14", "T9WN 3 30 0"}, Rows("SELECT CONCAT(ItemID, ' ', ROUND(CostUM1), ' ', ROUND(CostAmt), ' ', ROUND(CostUM2)) FROM WM_tblNormSO WHERE SOMRowID = '" & Order & "' ORDER BY ItemID"))
     End Sub
 
-    ' An invoice of 4 of the order's 10 products takes 8.8 of its 22 m; the comparison shows both and the difference.
-    <Fact>
-    Public Sub CompareM_GridShowsTheOrdersNormBesideTheInvoicedNorm()
+    ' The reports' grids on an order of 10 products whose norm takes 22 m of material and 10 m of thread, and an invoice of 4 of
+    ' them (plus 1 more) that took 8.8 m of material and all the thread: each report's row of the key, in its column ("" none).
+    <Theory>
+    <InlineData("WM11", "ItemID", Material, "QtyUM1B", "13.2")>
+    <InlineData("WM13", "ItemID", Material, "QtyOut", "8.8")>
+    <InlineData("WM14", "ItemID", Material, "QtyUM1", "8.8")>
+    <InlineData("WM15", "ProductID", Product, "CostAmt", "74")>
+    <InlineData("WM17", "ItemID", Material, "CostAmt", "44")>
+    <InlineData("WM18", "ItemID", Material, "QtyUM1I", "8.8")>
+    <InlineData("WM19", "ItemID", Material, "QtyUM1D", "-13.2")>
+    <InlineData("WM19", "ItemID", "T9WN", "QtyUM1D", "")>
+    Public Sub Reports_GridShowsTheNormsOfTheOrdersAndInvoices(code As String, keyColumn As String, key As String, column As String, expected As String)
         Clear()
-        Exec("INSERT INTO WM_tblNormSO (SOMRowID, SODRowID, ItemID, QtyUM1, CostUM1, CostAmt) VALUES ('" & Order & "', 'T9WOD', '" & Material & "', 22, 5, 110)")
         Invoice()
-        Exec("INSERT INTO WM_tblNormSI (SIMRowID, SOMRowID, SODRowID, ItemID, QtyUM1, CostUM1, CostAmt) VALUES ('T9WS', '" & Order & "', 'T9WOD', '" & Material & "', 8.8, 5, 44)")
-        Dim screen = Session.Open("WM18")
+        Exec("INSERT INTO WM_tblNormSO (SOMRowID, SODRowID, ItemID, QtyUM1, CostUM1, CostAmt, Remark1) VALUES ('" & Order & "', 'T9WOD', '" & Material & "', 22, 5, 110, '" & Product & "'), ('" & Order & "', 'T9WOD', 'T9WN', 10, 3, 30, '" & Product & "')")
+        Exec("INSERT INTO WM_tblNormSI (SIMRowID, SOMRowID, SODRowID, ItemID, QtyUM1, CostUM1, CostAmt, Remark1) VALUES ('T9WS', '" & Order & "', 'T9WOD', '" & Material & "', 8.8, 5, 44, '" & Product & "'), ('T9WS', '" & Order & "', 'T9WOD', 'T9WN', 10, 3, 30, '" & Product & "')")
+        Dim screen = Session.Open(code)
         Session.Press(screen, "btnGrid")
         Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
-        Dim row = Enumerable.Range(0, grid.RowCount).Single(Function(i) CStr(grid.GetRowCellValue(i, "DocumentID")) = "T9WO-1")
-        Assert.Equal("22 8.8 -13.2 -66", String.Join(" ", {"QtyUM1O", "QtyUM1I", "QtyUM1D", "CostAmtD"}.Select(Function(c) CDec(grid.GetRowCellValue(row, c)).ToString("0.##"))))
+        Dim rows = Enumerable.Range(0, grid.RowCount).Where(Function(i) CStr(grid.GetRowCellValue(i, keyColumn)) = key)
+        Assert.Equal(expected, String.Join(" ", rows.Select(Function(i) CDec(grid.GetRowCellValue(i, column)).ToString("0.##"))))
     End Sub
 End Class
