@@ -74,10 +74,15 @@ BEGIN
     DROP TEMPORARY TABLE IF EXISTS HR_tmpOut;
     CREATE TEMPORARY TABLE HR_tmpOut AS
     SELECT e.BranchID3 AS BranchID, e.DepartID3 AS DepartID, e.DepartName, e.EmpID, e.EmpName, e.TaxCode, f.FullName, f.BirthDay, f.TaxNo,
-           e.NationID, e.NationID AS NationName, f.IDCard, f.RelativeID, f.Relative, f.BirthNo, f.BirthFile, '' AS ProvinceID, '' AS ProvinceName,
-           '' AS DistrictID, '' AS DistrictName, f.WardsID, '' AS WardsName, f.PeriodID1, f.PeriodID2
+           e.NationID, IFNULL(n.NationName1, '') AS NationName, f.IDCard, f.RelativeID, f.Relative, f.BirthNo, f.BirthFile,
+           IFNULL(d.ProvinceID, '') AS ProvinceID, IFNULL(v.ProvinceName, '') AS ProvinceName, IFNULL(w.DistrictID, '') AS DistrictID,
+           IFNULL(d.DistrictName, '') AS DistrictName, f.WardsID, IFNULL(w.WardsName, '') AS WardsName, f.PeriodID1, f.PeriodID2
       FROM HR_tblEmpFamily f
       JOIN HR_tmpEmp e ON e.EmpRowID = f.EmpRowID
+      LEFT JOIN CL_tblNationList n ON n.NationID = e.NationID
+      LEFT JOIN HI_tblWards w ON w.WardsID = f.WardsID
+      LEFT JOIN CL_tblDistrictList d ON d.DistrictID = w.DistrictID
+      LEFT JOIN CL_tblProvinceList v ON v.ProvinceID = d.ProvinceID
       LEFT JOIN AD_tblPeriodList p1 ON p1.PeriodID = f.PeriodID1
       LEFT JOIN AD_tblPeriodList p2 ON p2.PeriodID = f.PeriodID2
      WHERE f.IsPIT AND YEAR(IFNULL(p1.Date1, '1900-01-01')) <= CAST(YearID AS UNSIGNED) AND YEAR(IFNULL(p2.Date2, '9999-12-31')) >= CAST(YearID AS UNSIGNED)

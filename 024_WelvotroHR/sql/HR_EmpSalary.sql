@@ -1,0 +1,60 @@
+-- An employee's salary records (HR_clsEmpSalary) and family members (HR_clsEmpFamily), with the columns their saves pass;
+-- HI's insurance and income tax calculations and HI43 read them.
+
+CREATE TABLE HR_tblEmpSalary (
+    RowID        VARCHAR(20)   NOT NULL PRIMARY KEY,
+    EmpRowID     VARCHAR(20)   NOT NULL,
+    SalaryID     VARCHAR(5)    NOT NULL DEFAULT '',
+    DocumentID   VARCHAR(20)   NOT NULL DEFAULT '',
+    DocumentDate DATE          NULL,
+    Date1        DATE          NOT NULL,
+    iDueDay      DECIMAL(18,2) NOT NULL DEFAULT 0,
+    iDayStd      DECIMAL(18,2) NOT NULL DEFAULT 0,
+    iHourStd     DECIMAL(18,2) NOT NULL DEFAULT 0,
+    iDayOff      DECIMAL(18,2) NOT NULL DEFAULT 0,
+    SalaryInsur  DECIMAL(18,2) NOT NULL DEFAULT 0,
+    SalaryBasic  DECIMAL(18,2) NOT NULL DEFAULT 0,
+    SalaryBonus  DECIMAL(18,2) NOT NULL DEFAULT 0,
+    AdvanceAmt   DECIMAL(18,2) NOT NULL DEFAULT 0,
+    AdvanceBonus DECIMAL(18,2) NOT NULL DEFAULT 0,
+    SkillRate    DECIMAL(18,4) NOT NULL DEFAULT 0,
+    AbcRate      DECIMAL(18,4) NOT NULL DEFAULT 0,
+    IsPIT        BOOLEAN       NOT NULL DEFAULT TRUE,
+    IsSI         BOOLEAN       NOT NULL DEFAULT FALSE,
+    IsHI         BOOLEAN       NOT NULL DEFAULT FALSE,
+    IsJL         BOOLEAN       NOT NULL DEFAULT FALSE,
+    IsUF         BOOLEAN       NOT NULL DEFAULT FALSE,
+    IsTrial      BOOLEAN       NOT NULL DEFAULT FALSE,
+    PITID        VARCHAR(10)   NOT NULL DEFAULT '',
+    Remark       VARCHAR(200)  NOT NULL DEFAULT '',
+    iApp         TINYINT       NOT NULL DEFAULT 0,
+    CreatorID    VARCHAR(20)   NOT NULL DEFAULT '',
+    CreatedDate  DATETIME      NOT NULL DEFAULT CURRENT_TIMESTAMP,
+    KEY (EmpRowID, Date1)
+);
+
+-- IsPIT: a dependant of the employee for income tax, from PeriodID1 to PeriodID2; WardsID (HI_tblWards) is where the birth was registered.
+CREATE TABLE HR_tblEmpFamily (
+    RowID       VARCHAR(20)  NOT NULL PRIMARY KEY,
+    EmpRowID    VARCHAR(20)  NOT NULL,
+    FullName    VARCHAR(100) NOT NULL DEFAULT '',
+    RelativeID  VARCHAR(50)  NOT NULL DEFAULT '',
+    Relative    VARCHAR(100) NOT NULL DEFAULT '',
+    BirthDay    DATE         NULL,
+    IDCard      VARCHAR(50)  NOT NULL DEFAULT '',
+    TaxNo       VARCHAR(50)  NOT NULL DEFAULT '',
+    Occupation  VARCHAR(100) NOT NULL DEFAULT '',
+    Addr        VARCHAR(250) NOT NULL DEFAULT '',
+    Tel         VARCHAR(50)  NOT NULL DEFAULT '',
+    IsPIT       BOOLEAN      NOT NULL DEFAULT FALSE,
+    BirthNo     VARCHAR(50)  NOT NULL DEFAULT '',
+    BirthFile   VARCHAR(50)  NOT NULL DEFAULT '',
+    WardsID     VARCHAR(10)  NOT NULL DEFAULT '',
+    PeriodID1   VARCHAR(10)  NOT NULL DEFAULT '',
+    PeriodID2   VARCHAR(10)  NOT NULL DEFAULT '',
+    Remark1     VARCHAR(250) NOT NULL DEFAULT '',
+    Remark2     VARCHAR(250) NOT NULL DEFAULT '',
+    CreatorID   VARCHAR(20)  NOT NULL DEFAULT '',
+    CreatedDate DATETIME     NOT NULL DEFAULT CURRENT_TIMESTAMP,
+    KEY (EmpRowID)
+);
