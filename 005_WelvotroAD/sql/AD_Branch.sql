@@ -93,13 +93,22 @@ BEGIN
     UPDATE AD_tblBranchList b SET b.Logo = IF(IFNULL(IsDel, 0) = 1, NULL, Logo) WHERE b.BranchID = BranchID;
 END //
 
--- The periods of the iPeriodic kind; iRange > 0 keeps those from iRange years before this year on.
+-- The periods of the iPeriodic kind; iRange > 0 keeps those from iRange years before this year on. Years (4), where the list
+-- holds none, are the years of its months, coded yyyy.
 CREATE PROCEDURE AD_spPeriodList(IN iRange TINYINT, IN iPeriodic TINYINT)
 BEGIN
-    SELECT p.PeriodID, p.PeriodName, p.Date1, p.Date2
-      FROM AD_tblPeriodList p
-     WHERE (IFNULL(iPeriodic, 0) = 0 OR p.iPeriodic = iPeriodic) AND (IFNULL(iRange, 0) = 0 OR YEAR(p.Date1) >= YEAR(CURDATE()) - iRange)
-     ORDER BY p.PeriodID;
+    IF iPeriodic = 4 AND NOT EXISTS (SELECT 1 FROM AD_tblPeriodList y WHERE y.iPeriodic = 4) THEN
+        SELECT CAST(YEAR(p.Date1) AS CHAR(4)) AS PeriodID, CAST(YEAR(p.Date1) AS CHAR(4)) AS PeriodName, MIN(p.Date1) AS Date1, MAX(p.Date2) AS Date2
+          FROM AD_tblPeriodList p
+         WHERE p.iPeriodic = 1 AND (IFNULL(iRange, 0) = 0 OR YEAR(p.Date1) >= YEAR(CURDATE()) - iRange)
+         GROUP BY YEAR(p.Date1)
+         ORDER BY 1;
+    ELSE
+        SELECT p.PeriodID, p.PeriodName, p.Date1, p.Date2
+          FROM AD_tblPeriodList p
+         WHERE (IFNULL(iPeriodic, 0) = 0 OR p.iPeriodic = iPeriodic) AND (IFNULL(iRange, 0) = 0 OR YEAR(p.Date1) >= YEAR(CURDATE()) - iRange)
+         ORDER BY p.PeriodID;
+    END IF;
 END //
 
 DELIMITER ;

@@ -1,0 +1,191 @@
+Imports DevExpress.XtraGrid
+Imports DevExpress.XtraGrid.Views.Grid
+Imports Welvotro.AP
+
+' HI's insurance and income tax: a tax table (HIPT), the calculations (HI91, HI92) on an employee whose salary record HR keeps,
+' the sheets they write (HII, HIP, HIUF) and the reports on them (HI31, HI41, HI42, HI43), each opened from the menu.
+<Collection("Program")>
+Public Class HITests
+    Private Const Emp = "THI1", Table = "THIT"
+
+    Private Shared Sub Exec(sql As String)
+        With JS_SVR
+            .SqlCmdType = CommandType.Text
+            .SqlText = sql
+            .SqlParaClear()
+            .ExecNonTrans()
+        End With
+    End Sub
+
+    Private Shared Function Value(sql As String) As Decimal
+        With JS_SVR
+            .SqlCmdType = CommandType.Text
+            .SqlText = sql
+            .SqlParaClear()
+            Return CDec(.ReturnDataTable().Rows(0)(0))
+        End With
+    End Function
+
+    ' The employee at work in CN01 since 2020, insured on 30,000,000 (above the social and health insurance's cap of 23,000,000)
+    ' and paid 25,000,000 + 5,000,000 taxed on the table THIT: 11,000,000 for the taxpayer, 5% to 5M, 10% to 10M, 15% above.
+    Private Shared Sub Employee()
+        Exec("DELETE FROM HR_tblEmpList WHERE EmpRowID = '" & Emp & "'")
+        Exec("DELETE FROM HR_tblEmpJob WHERE EmpRowID = '" & Emp & "'")
+        Exec("DELETE FROM HR_tblEmpSalary WHERE EmpRowID = '" & Emp & "'")
+        Exec("DELETE FROM HI_tblPITTable WHERE PITID = '" & Table & "'")
+        Exec("DELETE FROM HI_tblPITTableDetail WHERE PITID = '" & Table & "'")
+        Exec("INSERT INTO HR_tblEmpList (EmpRowID, EmpID, EmpName, EnterDate, TaxCode) VALUES ('" & Emp & "', '" & Emp & "', 'Nhân viên BH', '2020-01-01', '8001')")
+        Exec("INSERT INTO HR_tblEmpJob (RowID, EmpRowID, BranchID, Date1) VALUES ('" & Emp & "', '" & Emp & "', 'CN01', '2020-01-01')")
+        Exec("INSERT INTO HR_tblEmpSalary (RowID, EmpRowID, Date1, SalaryInsur, SalaryBasic, SalaryBonus, IsPIT, IsSI, IsHI, IsJL, IsUF, PITID) " &
+             "VALUES ('" & Emp & "', '" & Emp & "', '2020-01-01', 30000000, 25000000, 5000000, 1, 1, 1, 1, 1, '" & Table & "')")
+        Exec("INSERT INTO HI_tblPITTable (PITID, PITName1, AmtDed1, AmtDed2) VALUES ('" & Table & "', 'Biểu thử', 11000000, 4400000)")
+        Exec("INSERT INTO HI_tblPITTableDetail (PITID, Income1, Income2, LevelPer) VALUES ('" & Table & "', 0, 5000000, 5), ('" & Table & "', 5000000, 10000000, 10), ('" & Table & "', 10000000, 0, 15)")
+    End Sub
+
+    ' Runs a calculation (HI91, HI92) from the menu on the session's period, as its dialog's run button does.
+    Private Shared Sub Calc(code As String)
+        Dim failed As Exception = Nothing
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   Dim f = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.Modal)
+                                   If f Is Nothing Then Return
+                                   timer.Stop()
+                                   Try
+                                       Session.Press(f, "btnPrint")
+                                       Assert.EndsWith("hoàn thành.", Session.Find(Of JS_PrintBar)(f, "JS_PrintBar1").Msg)
+                                   Catch ex As Exception
+                                       failed = ex
+                                   End Try
+                                   f.Close()
+                               End Sub
+        timer.Start()
+        Call New Welvotro.frmMain().Show()
+        AP_Menu.MenuMdi(New JS_MenuAllow With {.MenuID = code})
+        timer.Dispose()
+        If failed IsNot Nothing Then Throw failed
+    End Sub
+
+    Private Shared Function Detail(column As String) As Decimal
+        Return Value("SELECT d." & column & " FROM HI_tblInsurCalcDetail d JOIN HI_tblInsurCalc c ON c.MRowID = d.MRowID WHERE d.EmpRowID = '" & Emp & "' AND c.PeriodID = '" & JS_PeriodID & "'")
+    End Function
+
+    ' A report screen's rows for the employee, as its grid button shows them.
+    Private Shared Function ReportRow(code As String, grid As String) As Dictionary(Of String, Object)
+        Dim screen = Session.Open(code)
+        Session.Press(screen, "btnGrid")
+        Dim view = Session.Find(Of GridView)(screen, grid)
+        Dim row = Enumerable.Range(0, view.RowCount).Single(Function(i) CStr(view.GetRowCellValue(i, "EmpID")) = Emp)
+        Return view.Columns.Cast(Of Columns.GridColumn).ToDictionary(Function(c) c.FieldName, Function(c) view.GetRowCellValue(row, c.FieldName))
+    End Function
+
+    <Fact>
+    Public Sub PITTable_SavesItsBracketsAndReopensThem()
+        Exec("DELETE FROM HI_tblPITTable WHERE PITID = 'THIN'")
+        Dim screen = Session.Open("HIPT")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "txtPITID", "THIN")
+        Session.Enter(screen, "txtPITName1", "Biểu mới")
+        Session.Enter(screen, "nudAmtDed1", 11000000D)
+        Session.Press(screen, "btnSave")
+        Assert.Equal(2, CType(screen, JS_Form).iStatus)
+        Dim lines = CType(Session.Find(Of GridControl)(screen, "dgcDetail").DataSource, DataTable)
+        lines.Rows.Add(0D, 5000000D, 5D, 0D)
+        lines.Rows.Add(5000000D, 0D, 10D, 0D)
+        Session.Press(screen, "btnSave")
+        Assert.Equal(1, CType(screen, JS_Form).iStatus)
+
+        screen = Session.Open("HIPT")
+        Dim list = Session.Find(Of GridView)(screen, "dgvList")
+        list.FocusedRowHandle = Enumerable.Range(0, list.RowCount).Single(Function(i) CStr(list.GetRowCellValue(i, "PITID")) = "THIN")
+        Application.DoEvents()
+        Assert.Equal(11000000D, CDec(list.GetRowCellValue(list.FocusedRowHandle, "AmtDed1")))
+        Dim brackets = Session.Find(Of GridView)(screen, "dgvDetail")
+        Assert.Equal(2, brackets.RowCount)
+        Assert.Equal(10D, CDec(brackets.GetRowCellValue(1, "LevelPer")))
+    End Sub
+
+    <Fact>
+    Public Sub InsurCalc_CapsTheBaseReplacesThePeriodsSheetAndShowsOnHIIAndHI31()
+        Employee()
+        Calc("HI91")
+        Calc("HI91")
+        Assert.Equal(1D, Value("SELECT COUNT(*) FROM HI_tblInsurCalcDetail d JOIN HI_tblInsurCalc c ON c.MRowID = d.MRowID WHERE d.EmpRowID = '" & Emp & "' AND c.PeriodID = '" & JS_PeriodID & "'"))
+        Assert.Equal(23000000D, Detail("AmtCalcSI"))
+        Assert.Equal(1840000D, Detail("AmtEmpSI"))
+        Assert.Equal(4140000D, Detail("AmtComSI"))
+        Assert.Equal(30000000D, Detail("AmtCalcJL"))
+        Assert.Equal(11500000D, Detail("AmtCalcUF"))
+
+        Dim screen = Session.Open("HII")
+        Dim list = Session.Find(Of GridView)(screen, "dgvList")
+        list.FocusedRowHandle = Enumerable.Range(0, list.RowCount).Single(Function(i) CStr(list.GetRowCellValue(i, "BranchID")) = "CN01")
+        Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabList").SelectedTabPage = Session.Find(Of DevExpress.XtraTab.XtraTabPage)(screen, "pageDoc")
+        Application.DoEvents()
+        Dim lines = Session.Find(Of GridView)(screen, "dgvDetail")
+        Dim row = Enumerable.Range(0, lines.RowCount).Single(Function(i) CStr(lines.GetRowCellValue(i, "EmpID")) = Emp)
+        Assert.Equal(345000D, CDec(lines.GetRowCellValue(row, "AmtEmpHI")))
+
+        Dim report = ReportRow("HI31", "dgvGrid")
+        Assert.Equal(1840000D + 345000D + 300000D + 115000D, CDec(report("AmtEmp")))
+    End Sub
+
+    <Fact>
+    Public Sub PITCalc_TaxesPayLessInsuranceAndDeductionOnTheBracketsAndShowsOnHI41AndHI42()
+        Employee()
+        Calc("HI91")
+        Calc("HI92")
+        ' 30,000,000 less the employee's insurance (1,840,000 + 345,000 + 300,000) and the table's 11,000,000: 16,515,000,
+        ' taxed 5% of 5M + 10% of 5M + 15% of 6,515,000.
+        Dim monthly = ReportRow("HI41", "dgvGrid")
+        Assert.Equal(2485000D, CDec(monthly("InsurDed")))
+        Assert.Equal(16515000D, CDec(monthly("IncomePIT")))
+        Assert.Equal(1727250D, CDec(monthly("AmountPIT")))
+        Dim yearly = ReportRow("HI42", "dgvGrid")
+        Assert.Equal(1727250D, CDec(yearly("AmountPIT")))
+
+        Dim screen = Session.Open("HIP")
+        Dim list = Session.Find(Of GridView)(screen, "dgvList")
+        Assert.Contains(Enumerable.Range(0, list.RowCount), Function(i) CStr(list.GetRowCellValue(i, "PITID")) = Table)
+    End Sub
+
+    <Fact>
+    Public Sub UnionFee_SavesASheetWithItsLinesAndRefusesOneWithout()
+        Employee()
+        Dim screen = Session.Open("HIUF")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "cmbBranchID", "CN01")
+        Session.Enter(screen, "txtMemo1", "KPCĐ thử")
+        Session.Press(screen, "btnSave")
+        Assert.Equal(2, CType(screen, JS_Form).iStatus)
+        Dim lines = CType(Session.Find(Of GridControl)(screen, "dgcDetail").DataSource, DataTable)
+        Dim line = lines.NewRow()
+        line("EmpRowID") = Emp : line("AmtCalcUF") = 11500000D : line("AmtEmpUF") = 115000D : line("AmtComUF") = 230000D
+        lines.Rows.Add(line)
+        Session.Press(screen, "btnSave")
+        Assert.Equal(1, CType(screen, JS_Form).iStatus)
+
+        screen = Session.Open("HIUF")
+        Dim list = Session.Find(Of GridView)(screen, "dgvList")
+        list.FocusedRowHandle = Enumerable.Range(0, list.RowCount).Last(Function(i) CStr(list.GetRowCellValue(i, "Memo1")) = "KPCĐ thử")
+        Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabList").SelectedTabPage = Session.Find(Of DevExpress.XtraTab.XtraTabPage)(screen, "pageDoc")
+        Application.DoEvents()
+        Dim detail = Session.Find(Of GridView)(screen, "dgvDetail")
+        Assert.Equal(Emp, CStr(detail.GetRowCellValue(0, "EmpID")))
+        Assert.Equal(345000D, CDec(detail.GetRowCellValue(0, "AmtExpUF")))
+    End Sub
+
+    <Fact>
+    Public Sub PitFamily_ListsTheDependantsWithTheirWardsDistrictAndProvince()
+        Employee()
+        Exec("DELETE FROM HR_tblEmpFamily WHERE EmpRowID = '" & Emp & "'")
+        Exec("INSERT IGNORE INTO CL_tblProvinceList (ProvinceID, ProvinceName) VALUES ('THP', 'Tỉnh thử')")
+        Exec("INSERT IGNORE INTO CL_tblDistrictList (DistrictID, DistrictName, ProvinceID) VALUES ('THD', 'Huyện thử', 'THP')")
+        Exec("INSERT IGNORE INTO HI_tblWards (WardsID, WardsName, DistrictID) VALUES ('THW', 'Xã thử', 'THD')")
+        Exec("INSERT INTO HR_tblEmpFamily (RowID, EmpRowID, FullName, IsPIT, WardsID) VALUES ('THF1', '" & Emp & "', 'Con thử', 1, 'THW'), ('THF2', '" & Emp & "', 'Không tính', 0, '')")
+        Dim family = ReportRow("HI43", "dgbGrid")
+        Assert.Equal("Con thử", family("FullName"))
+        Assert.Equal("Xã thử", family("WardsName"))
+        Assert.Equal("Huyện thử", family("DistrictName"))
+        Assert.Equal("Tỉnh thử", family("ProvinceName"))
+    End Sub
+End Class
