@@ -151,6 +151,45 @@ Public Class HITests
     End Sub
 
     <Fact>
+    Public Sub InsurSheet_TakesPickedOrWorkedOutLinesAndSavesThem()
+        Employee()
+        Exec("DELETE d FROM HI_tblInsurCalcDetail d JOIN HI_tblInsurCalc c ON c.MRowID = d.MRowID WHERE c.Memo1 = 'BH thử'")
+        Exec("DELETE FROM HI_tblInsurCalc WHERE Memo1 = 'BH thử'")
+        Dim screen = Session.Open("HII")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "cmbBranchID", "CN01")
+        Session.Enter(screen, "txtMemo1", "BH thử")
+        Dim failed As Exception = Nothing
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   Dim f = Application.OpenForms.OfType(Of Welvotro.HR.HR_frmEmpMulti).FirstOrDefault()
+                                   If f Is Nothing Then Return
+                                   timer.Stop()
+                                   Try
+                                       Session.Press(f, "btnFind")
+                                       Dim staff = Session.Find(Of GridView)(f, "dgvList")
+                                       staff.SelectRow(Enumerable.Range(0, staff.RowCount).Single(Function(i) CStr(staff.GetRowCellValue(i, "EmpID")) = Emp))
+                                       Session.Press(f, "btnSave")
+                                   Catch ex As Exception
+                                       failed = ex : f.Close()
+                                   End Try
+                               End Sub
+        timer.Start()
+        Session.Press(screen, "btnSelect")
+        timer.Dispose()
+        If failed IsNot Nothing Then Throw failed
+        Dim lines = Session.Find(Of GridView)(screen, "dgvDetail")
+        Assert.Equal(Emp, CStr(lines.GetRowCellValue(lines.RowCount - 1, "EmpID")))
+        Session.Press(screen, "btnGet")
+        Dim row = Enumerable.Range(0, lines.RowCount).Single(Function(i) CStr(lines.GetRowCellValue(i, "EmpID")) = Emp)
+        Assert.Equal(1840000D, CDec(lines.GetRowCellValue(row, "AmtEmpSI")))
+        Session.Press(screen, "btnSave")
+        Assert.Equal(1, CType(screen, JS_Form).iStatus)
+
+        Assert.Equal(1840000D, Value("SELECT d.AmtEmpSI FROM HI_tblInsurCalcDetail d JOIN HI_tblInsurCalc c ON c.MRowID = d.MRowID WHERE c.Memo1 = 'BH thử' AND d.EmpRowID = '" & Emp & "'"))
+    End Sub
+
+    <Fact>
     Public Sub PITCalc_TaxesPayLessInsuranceAndDeductionOnTheBracketsAndShowsOnHI41AndHI42()
         Employee()
         Calc("HI91")
@@ -170,7 +209,7 @@ Public Class HITests
     End Sub
 
     <Fact>
-    Public Sub UnionFee_SavesASheetWithItsLinesAndRefusesOneWithout()
+    Public Sub UnionFee_SavesASheetWithItsLinesRefusesOneWithoutAndDeletesIt()
         Employee()
         Dim screen = Session.Open("HIUF")
         Session.Press(screen, "btnAdd")
@@ -193,6 +232,12 @@ Public Class HITests
         Dim detail = Session.Find(Of GridView)(screen, "dgvDetail")
         Assert.Equal(Emp, CStr(detail.GetRowCellValue(0, "EmpID")))
         Assert.Equal(345000D, CDec(detail.GetRowCellValue(0, "AmtExpUF")))
+        Dim sheet = CStr(list.GetRowCellValue(list.FocusedRowHandle, "MRowID"))
+        Assert.Equal(1D, Value("SELECT COUNT(*) FROM HI_tblUnionFee u WHERE u.MRowID = '" & sheet & "'"))
+        Using Session.Answer(DialogResult.Yes)
+            Session.Press(screen, "btnDel")
+        End Using
+        Assert.Equal(0D, Value("SELECT COUNT(*) FROM HI_tblUnionFee u WHERE u.MRowID = '" & sheet & "'"))
     End Sub
 
     <Fact>
