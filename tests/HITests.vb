@@ -32,6 +32,7 @@ Public Class HITests
         Exec("DELETE FROM HR_tblEmpList WHERE EmpRowID = '" & Emp & "'")
         Exec("DELETE FROM HR_tblEmpJob WHERE EmpRowID = '" & Emp & "'")
         Exec("DELETE FROM HR_tblEmpSalary WHERE EmpRowID = '" & Emp & "'")
+        Exec("DELETE FROM HR_tblEmpFamily WHERE EmpRowID = '" & Emp & "'")
         Exec("DELETE FROM HI_tblPITTable WHERE PITID = '" & Table & "'")
         Exec("DELETE FROM HI_tblPITTableDetail WHERE PITID = '" & Table & "'")
         Exec("INSERT INTO HR_tblEmpList (EmpRowID, EmpID, EmpName, EnterDate, TaxCode) VALUES ('" & Emp & "', '" & Emp & "', 'Nhân viên BH', '2020-01-01', '8001')")
@@ -192,16 +193,21 @@ Public Class HITests
     <Fact>
     Public Sub PITCalc_TaxesPayLessInsuranceAndDeductionOnTheBracketsAndShowsOnHI41AndHI42()
         Employee()
+        ' One dependant counted for tax now; one not counted for tax, one whose deduction ended in 2024.
+        Exec("INSERT INTO HR_tblEmpFamily (RowID, EmpRowID, FullName, IsPIT, PeriodID1, PeriodID2) VALUES ('THF1', '" & Emp & "', 'Con', 1, '2024/01', ''), " &
+             "('THF2', '" & Emp & "', 'Không tính', 0, '', ''), ('THF3', '" & Emp & "', 'Đã hết', 1, '2024/01', '2024/06')")
         Calc("HI91")
         Calc("HI92")
-        ' 30,000,000 less the employee's insurance (1,840,000 + 345,000 + 300,000) and the table's 11,000,000: 16,515,000,
-        ' taxed 5% of 5M + 10% of 5M + 15% of 6,515,000.
+        ' 30,000,000 less the employee's insurance (1,840,000 + 345,000 + 300,000), the table's 11,000,000 and 4,400,000 for the one
+        ' dependant: 12,115,000, taxed 5% of 5M + 10% of 5M + 15% of 2,115,000.
         Dim monthly = ReportRow("HI41", "dgvGrid")
         Assert.Equal(2485000D, CDec(monthly("InsurDed")))
-        Assert.Equal(16515000D, CDec(monthly("IncomePIT")))
-        Assert.Equal(1727250D, CDec(monthly("AmountPIT")))
+        Assert.Equal(4400000D, CDec(monthly("FamilyDed")))
+        Assert.Equal(12115000D, CDec(monthly("IncomePIT")))
+        Assert.Equal(1067250D, CDec(monthly("AmountPIT")))
+        Assert.Equal("8001", monthly("TaxCode"))
         Dim yearly = ReportRow("HI42", "dgvGrid")
-        Assert.Equal(1727250D, CDec(yearly("AmountPIT")))
+        Assert.Equal(1067250D, CDec(yearly("AmountPIT")))
 
         Dim screen = Session.Open("HIP")
         Dim list = Session.Find(Of GridView)(screen, "dgvList")
@@ -243,7 +249,6 @@ Public Class HITests
     <Fact>
     Public Sub PitFamily_ListsTheDependantsWithTheirWardsDistrictAndProvince()
         Employee()
-        Exec("DELETE FROM HR_tblEmpFamily WHERE EmpRowID = '" & Emp & "'")
         Exec("INSERT IGNORE INTO CL_tblProvinceList (ProvinceID, ProvinceName) VALUES ('THP', 'Tỉnh thử')")
         Exec("INSERT IGNORE INTO CL_tblDistrictList (DistrictID, DistrictName, ProvinceID) VALUES ('THD', 'Huyện thử', 'THP')")
         Exec("INSERT IGNORE INTO HI_tblWards (WardsID, WardsName, DistrictID) VALUES ('THW', 'Xã thử', 'THD')")

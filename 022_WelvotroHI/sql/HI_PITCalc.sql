@@ -34,7 +34,8 @@ DELIMITER //
 
 -- HI_tmpPIT: the taxed employees of the branch ('': every branch) at work in the period: pay from the salary record in force at the
 -- period's end (HR_tblEmpSalary: SalaryBasic + SalaryBonus, IsPIT, PITID, else the first open table), the employee's insurance of the
--- period's HII sheets, the table's own deduction, and the tax of the table on what remains.
+-- period's HII sheets, the table's deductions (AmtDed1 for the taxpayer, AmtDed2 for each dependant of HR_tblEmpFamily counted for
+-- income tax in the period), and the tax of the table on what remains.
 CREATE PROCEDURE HI_spPITCalc_Tmp(IN BranchID VARCHAR(10), IN PeriodID VARCHAR(10))
 BEGIN
     DECLARE vDate1 DATE DEFAULT CURDATE();
@@ -45,7 +46,7 @@ BEGIN
     CALL HR_spEmpList_OnDate(vDate2);
     DROP TEMPORARY TABLE IF EXISTS HI_tmpPIT;
     CREATE TEMPORARY TABLE HI_tmpPIT AS
-    SELECT e.EmpRowID, e.EmpID, e.EmpName, e.BranchID3 AS BranchID, IF(IFNULL(s.PITID, '') = '', vPIT, s.PITID) AS PITID,
+    SELECT e.EmpRowID, e.EmpID, e.EmpName, e.TaxCode, e.BranchID3 AS BranchID, IF(IFNULL(s.PITID, '') = '', vPIT, s.PITID) AS PITID,
            IFNULL(s.SalaryBasic, 0) + IFNULL(s.SalaryBonus, 0) AS SalaryAmt,
            IFNULL(s.SalaryBasic, 0) + IFNULL(s.SalaryBonus, 0) AS SalaryPIT,
            (SELECT IFNULL(SUM(d.AmtEmpSI + d.AmtEmpHI + d.AmtEmpJL), 0) FROM HI_tblInsurCalcDetail d JOIN HI_tblInsurCalc c ON c.MRowID = d.MRowID
@@ -57,7 +58,12 @@ BEGIN
                                                  ORDER BY s2.Date1 DESC LIMIT 1)
      WHERE (IFNULL(BranchID, '') = '' OR e.BranchID3 = BranchID) AND IFNULL(e.EnterDate, vDate1) <= vDate2 AND IFNULL(s.IsPIT, 1)
        AND NOT EXISTS (SELECT 1 FROM HR_tblEmpQuit q WHERE q.EmpRowID = e.EmpRowID AND q.iPause = 0 AND q.Date1 < vDate1);
-    UPDATE HI_tmpPIT i JOIN HI_tblPITTable t ON t.PITID = i.PITID SET i.SelfDed = t.AmtDed1;
+    UPDATE HI_tmpPIT i JOIN HI_tblPITTable t ON t.PITID = i.PITID
+       SET i.SelfDed = t.AmtDed1,
+           i.FamilyDed = t.AmtDed2 * (SELECT COUNT(*) FROM HR_tblEmpFamily f
+                                        LEFT JOIN AD_tblPeriodList p1 ON p1.PeriodID = f.PeriodID1
+                                        LEFT JOIN AD_tblPeriodList p2 ON p2.PeriodID = f.PeriodID2
+                                       WHERE f.EmpRowID = i.EmpRowID AND f.IsPIT AND IFNULL(p1.Date1, vDate1) <= vDate2 AND IFNULL(p2.Date2, vDate2) >= vDate1);
     UPDATE HI_tmpPIT i SET i.IncomePIT = GREATEST(i.SalaryPIT - i.InsurDed - i.OtherDed - i.SelfDed - i.FamilyDed, 0);
     UPDATE HI_tmpPIT i SET i.AmountPIT = HI_fnPIT(i.PITID, i.IncomePIT);
     DROP TEMPORARY TABLE IF EXISTS HR_tmpEmp;
@@ -131,7 +137,7 @@ END //
 CREATE PROCEDURE HI_spPITCalcDetail_Get(IN BranchID VARCHAR(10), IN PeriodID VARCHAR(10))
 BEGIN
     CALL HI_spPITCalc_Tmp(IFNULL(BranchID, ''), PeriodID);
-    SELECT i.EmpRowID, i.EmpID, i.EmpName, '' AS TaxCode, i.SalaryAmt, i.SalaryPIT, i.InsurDed, i.OtherDed, i.SelfDed, i.FamilyDed, i.IncomePIT, i.AmountPIT
+    SELECT i.EmpRowID, i.EmpID, i.EmpName, i.TaxCode, i.SalaryAmt, i.SalaryPIT, i.InsurDed, i.OtherDed, i.SelfDed, i.FamilyDed, i.IncomePIT, i.AmountPIT
       FROM HI_tmpPIT i ORDER BY i.EmpID;
     DROP TEMPORARY TABLE IF EXISTS HI_tmpPIT;
 END //
