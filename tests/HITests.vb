@@ -206,6 +206,14 @@ Public Class HITests
         Assert.Equal(12115000D, CDec(monthly("IncomePIT")))
         Assert.Equal(1067250D, CDec(monthly("AmountPIT")))
         Assert.Equal("8001", monthly("TaxCode"))
+        Dim pivot = IO.Path.Combine(IO.Path.GetTempPath(), "HI_rptPitMonthly.xlsx")
+        IO.File.Delete(pivot)
+        Session.Press(Application.OpenForms.OfType(Of Welvotro.HI.HI_rptPitMonthly).Last(), "btnPivot")
+        Dim zip As Object = Reflection.Assembly.Load("System.IO.Compression.FileSystem, Version=4.0.0.0, Culture=neutral, PublicKeyToken=b77a5c561934e089").GetType("System.IO.Compression.ZipFile").GetMethod("OpenRead").Invoke(Nothing, {pivot})
+        Using sheet As New IO.StreamReader(CType(zip.GetEntry("xl/worksheets/sheet1.xml").Open(), IO.Stream))
+            Assert.Contains("1067250", sheet.ReadToEnd())
+        End Using
+        zip.Dispose()
         Dim yearly = ReportRow("HI42", "dgvGrid")
         Assert.Equal(1067250D, CDec(yearly("AmountPIT")))
 
@@ -260,5 +268,12 @@ Public Class HITests
         Assert.Equal("Xã thử", family("WardsName"))
         Assert.Equal("Huyện thử", family("DistrictName"))
         Assert.Equal("Tỉnh thử", family("ProvinceName"))
+        ' The address picker of HR's family screen lists the open wards with their district.
+        Exec("INSERT IGNORE INTO HI_tblWards (WardsID, WardsName, DistrictID, IsLocked) VALUES ('THWX', 'Xã khóa', 'THD', 1)")
+        Dim picker As New JS_Combo
+        Call New Welvotro.HR.HI_cmbWards With {.Combo = picker}.DataLoad()
+        Dim wards = CType(picker.DataSource, DataTable)
+        Assert.Equal("Huyện thử", wards.Select("WardsID = 'THW'").Single()("DistrictName"))
+        Assert.Empty(wards.Select("WardsID = 'THWX'"))
     End Sub
 End Class
