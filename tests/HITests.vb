@@ -193,6 +193,8 @@ Public Class HITests
     <Fact>
     Public Sub PITCalc_TaxesPayLessInsuranceAndDeductionOnTheBracketsAndShowsOnHI41AndHI42()
         Employee()
+        Exec("DELETE d FROM HI_tblPITCalcDetail d JOIN HI_tblPITCalc c ON c.MRowID = d.MRowID WHERE c.Memo1 = 'TNCN thử'")
+        Exec("DELETE FROM HI_tblPITCalc WHERE Memo1 = 'TNCN thử'")
         ' One dependant counted for tax now; one not counted for tax, one whose deduction ended in 2024.
         Exec("INSERT INTO HR_tblEmpFamily (RowID, EmpRowID, FullName, IsPIT, PeriodID1, PeriodID2) VALUES ('THF1', '" & Emp & "', 'Con', 1, '2024/01', ''), " &
              "('THF2', '" & Emp & "', 'Không tính', 0, '', ''), ('THF3', '" & Emp & "', 'Đã hết', 1, '2024/01', '2024/06')")
@@ -217,9 +219,16 @@ Public Class HITests
         Dim yearly = ReportRow("HI42", "dgvGrid")
         Assert.Equal(1067250D, CDec(yearly("AmountPIT")))
 
+        ' A sheet entered on HIP: the worked-out lines of the period, saved under the chosen table.
         Dim screen = Session.Open("HIP")
-        Dim list = Session.Find(Of GridView)(screen, "dgvList")
-        Assert.Contains(Enumerable.Range(0, list.RowCount), Function(i) CStr(list.GetRowCellValue(i, "PITID")) = Table)
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "cmbBranchID", "CN01")
+        Session.Enter(screen, "cmbPITID", Table)
+        Session.Enter(screen, "txtMemo1", "TNCN thử")
+        Session.Press(screen, "btnGet")
+        Session.Press(screen, "btnSave")
+        Assert.Equal(1, CType(screen, JS_Form).iStatus)
+        Assert.Equal(1067250D, Value("SELECT d.AmountPIT FROM HI_tblPITCalcDetail d JOIN HI_tblPITCalc c ON c.MRowID = d.MRowID WHERE c.Memo1 = 'TNCN thử' AND c.PITID = '" & Table & "' AND d.EmpRowID = '" & Emp & "'"))
     End Sub
 
     <Fact>
