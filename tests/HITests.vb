@@ -43,27 +43,36 @@ Public Class HITests
         Exec("INSERT INTO HI_tblPITTableDetail (PITID, Income1, Income2, LevelPer) VALUES ('" & Table & "', 0, 5000000, 5), ('" & Table & "', 5000000, 10000000, 10), ('" & Table & "', 10000000, 0, 15)")
     End Sub
 
-    ' Runs a calculation (HI91, HI92) from the menu on the session's period, as its dialog's run button does.
-    Private Shared Sub Calc(code As String)
+    ' Does the work on the modal window that open shows (the first of type T), then closes it unless the work answered it.
+    Private Shared Sub OnDialog(Of T As Form)(work As Action(Of T), open As Action)
         Dim failed As Exception = Nothing
         Dim timer As New Timer With {.Interval = 100}
         AddHandler timer.Tick, Sub()
-                                   Dim f = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.Modal)
+                                   Dim f = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Modal)
                                    If f Is Nothing Then Return
                                    timer.Stop()
                                    Try
-                                       Session.Press(f, "btnPrint")
-                                       Assert.EndsWith("hoàn thành.", Session.Find(Of JS_PrintBar)(f, "JS_PrintBar1").Msg)
+                                       work(f)
                                    Catch ex As Exception
                                        failed = ex
                                    End Try
-                                   f.Close()
+                                   If f.DialogResult = DialogResult.None Then f.Close()
                                End Sub
         timer.Start()
-        Call New Welvotro.frmMain().Show()
-        AP_Menu.MenuMdi(New JS_MenuAllow With {.MenuID = code})
+        open()
         timer.Dispose()
         If failed IsNot Nothing Then Throw failed
+    End Sub
+
+    ' Runs a calculation (HI91, HI92) from the menu on the session's period, as its dialog's run button does.
+    Private Shared Sub Calc(code As String)
+        OnDialog(Of Form)(Sub(f)
+                              Session.Press(f, "btnPrint")
+                              Assert.EndsWith("hoàn thành.", Session.Find(Of JS_PrintBar)(f, "JS_PrintBar1").Msg)
+                          End Sub, Sub()
+                                       Call New Welvotro.frmMain().Show()
+                                       AP_Menu.MenuMdi(New JS_MenuAllow With {.MenuID = code})
+                                   End Sub)
     End Sub
 
     Private Shared Function Detail(column As String) As Decimal
@@ -160,25 +169,12 @@ Public Class HITests
         Session.Press(screen, "btnAdd")
         Session.Enter(screen, "cmbBranchID", "CN01")
         Session.Enter(screen, "txtMemo1", "BH thử")
-        Dim failed As Exception = Nothing
-        Dim timer As New Timer With {.Interval = 100}
-        AddHandler timer.Tick, Sub()
-                                   Dim f = Application.OpenForms.OfType(Of Welvotro.HR.HR_frmEmpMulti).FirstOrDefault()
-                                   If f Is Nothing Then Return
-                                   timer.Stop()
-                                   Try
-                                       Session.Press(f, "btnFind")
-                                       Dim staff = Session.Find(Of GridView)(f, "dgvList")
-                                       staff.SelectRow(Enumerable.Range(0, staff.RowCount).Single(Function(i) CStr(staff.GetRowCellValue(i, "EmpID")) = Emp))
-                                       Session.Press(f, "btnSave")
-                                   Catch ex As Exception
-                                       failed = ex : f.Close()
-                                   End Try
-                               End Sub
-        timer.Start()
-        Session.Press(screen, "btnSelect")
-        timer.Dispose()
-        If failed IsNot Nothing Then Throw failed
+        OnDialog(Of Welvotro.HR.HR_frmEmpMulti)(Sub(f)
+                                                    Session.Press(f, "btnFind")
+                                                    Dim staff = Session.Find(Of GridView)(f, "dgvList")
+                                                    staff.SelectRow(Enumerable.Range(0, staff.RowCount).Single(Function(i) CStr(staff.GetRowCellValue(i, "EmpID")) = Emp))
+                                                    Session.Press(f, "btnSave")
+                                                End Sub, Sub() Session.Press(screen, "btnSelect"))
         Dim lines = Session.Find(Of GridView)(screen, "dgvDetail")
         Assert.Equal(Emp, CStr(lines.GetRowCellValue(lines.RowCount - 1, "EmpID")))
         Session.Press(screen, "btnGet")
@@ -232,7 +228,7 @@ Public Class HITests
     End Sub
 
     <Fact>
-    Public Sub UnionFee_SavesASheetWithItsLinesRefusesOneWithoutAndDeletesIt()
+    Public Sub UnionFee_SavesASheetWithItsExcelLinesRefusesOneWithoutAndDeletesIt()
         Employee()
         Dim screen = Session.Open("HIUF")
         Session.Press(screen, "btnAdd")
@@ -240,10 +236,11 @@ Public Class HITests
         Session.Enter(screen, "txtMemo1", "KPCĐ thử")
         Session.Press(screen, "btnSave")
         Assert.Equal(2, CType(screen, JS_Form).iStatus)
-        Dim lines = CType(Session.Find(Of GridControl)(screen, "dgcDetail").DataSource, DataTable)
-        Dim line = lines.NewRow()
-        line("EmpRowID") = Emp : line("AmtCalcUF") = 11500000D : line("AmtEmpUF") = 115000D : line("AmtComUF") = 230000D
-        lines.Rows.Add(line)
+        ' The lines from Excel: the sheet as AP_ImportExcel saves it (its dialog answered OK).
+        Dim sheet = "`z" & JS_OutputName & "_HI_tmpUnionFee`"
+        Exec("DROP TABLE IF EXISTS " & sheet)
+        Exec("CREATE TABLE " & sheet & " AS SELECT '" & Emp & "' AS EmpID, '11500000' AS AmtCalcUF, '115000' AS AmtEmpUF, '230000' AS AmtComUF")
+        OnDialog(Of AP_ImportExcel)(Sub(f) f.DialogResult = DialogResult.OK, Sub() Session.Press(screen, "btnExcel"))
         Session.Press(screen, "btnSave")
         Assert.Equal(1, CType(screen, JS_Form).iStatus)
 
@@ -255,12 +252,12 @@ Public Class HITests
         Dim detail = Session.Find(Of GridView)(screen, "dgvDetail")
         Assert.Equal(Emp, CStr(detail.GetRowCellValue(0, "EmpID")))
         Assert.Equal(345000D, CDec(detail.GetRowCellValue(0, "AmtExpUF")))
-        Dim sheet = CStr(list.GetRowCellValue(list.FocusedRowHandle, "MRowID"))
-        Assert.Equal(1D, Value("SELECT COUNT(*) FROM HI_tblUnionFee u WHERE u.MRowID = '" & sheet & "'"))
+        Dim saved = CStr(list.GetRowCellValue(list.FocusedRowHandle, "MRowID"))
+        Assert.Equal(1D, Value("SELECT COUNT(*) FROM HI_tblUnionFee u WHERE u.MRowID = '" & saved & "'"))
         Using Session.Answer(DialogResult.Yes)
             Session.Press(screen, "btnDel")
         End Using
-        Assert.Equal(0D, Value("SELECT COUNT(*) FROM HI_tblUnionFee u WHERE u.MRowID = '" & sheet & "'"))
+        Assert.Equal(0D, Value("SELECT COUNT(*) FROM HI_tblUnionFee u WHERE u.MRowID = '" & saved & "'"))
     End Sub
 
     <Fact>
