@@ -118,6 +118,8 @@ Public Class EVTests
 
         Dim trial = ReportGrid("EV31")
         Dim row = Enumerable.Range(0, trial.RowCount).Single(Function(i) CStr(trial.GetRowCellValue(i, "InvSeri")) = Seri)
+        Assert.Equal("Cuối kỳ", trial.Columns("InvCountE").OwnerBand.Caption)
+        Assert.True(trial.Columns("InvCountE").Visible)
         Assert.Equal({2, 1, 1, 0, 48, 3}, {"iCount", "iUsed", "iDel", "iCancel", "InvCountE", "InvNo1E"}.Select(Function(c) CInt(trial.GetRowCellValue(row, c))))
         Assert.Equal("1", CStr(trial.GetRowCellValue(row, "InvDel")))
         Dim dels = ReportGrid("EV36")
@@ -138,7 +140,47 @@ Public Class EVTests
         Assert.Equal({"1|1", "1|2", ""}, vouchers.Select(Function(v) String.Concat(Rows("SELECT CONCAT(InvStatus, '|', InvNo) FROM EV_tblInvoice WHERE GAMRowID = '" & v & "'"))))
     End Sub
 
+    <Fact>
+    Public Sub InvoiceList_PrintAndPivotShowThePeriodsIssuedInvoices()
+        Dim voucher = NewVoucher()
+        Exec("INSERT INTO EV_tblInvoice (EVMRowID, GAMRowID, BranchID, InvForm, InvSeri, InvNo, InvDate, InvStatus) VALUES ('" & voucher & "', '" & voucher & "', '" & JS_BranchID & "', '1', '" & Seri & "', 5, CURDATE(), 1)")
+        Dim screen = Session.Open("EV39")
+        Session.Press(screen, "btnPrint")
+        Assert.Contains(Seri, PreviewText(Application.OpenForms.OfType(Of FR.FR_frmMaster).Last()))
+        Dim pivot = IO.Path.Combine(IO.Path.GetTempPath(), "EV_rptInvoiceList.xlsx")
+        IO.File.Delete(pivot)
+        Session.Press(screen, "btnPivot")
+        Assert.True(IO.File.Exists(pivot))
+    End Sub
+
+    <Fact>
+    Public Sub Pub_DraftShowsTheVouchersLinesAndTotalOnTheInvoice()
+        Distribution("EVD" & Seri.Substring(1, 4), 1, 9)
+        Dim voucher = NewVoucher()
+        Issue(Of EV_prtInvoicePub)(voucher, "EV1")
+        Dim text = PreviewText(Application.OpenForms.OfType(Of FR.FR_frmMaster).Last())
+        Assert.Contains("Hàng bán", text)
+        Assert.Contains("Ký hiệu " & Seri, text)
+        Assert.Matches("Tổng cộng tiền thanh toán: 1[.,]?100", text)
+    End Sub
+
 #Region "Helpers"
+    ''' <summary>Every text and cell that the report's preview shows.</summary>
+    Private Shared Function PreviewText(screen As Form) As String
+        Dim texts As New List(Of String)
+        Dim walk As Action(Of Control) = Sub(c)
+                                             If TypeOf c Is DataGridView Then
+                                                 texts.AddRange(CType(c, DataGridView).Rows.Cast(Of DataGridViewRow).SelectMany(Function(r) r.Cells.Cast(Of DataGridViewCell)).Select(Function(x) CStr(If(x.FormattedValue, ""))))
+                                             ElseIf TypeOf c Is Label Then
+                                                 texts.Add(c.Text)
+                                             End If
+                                             For Each child As Control In c.Controls
+                                                 walk(child)
+                                             Next
+                                         End Sub
+        walk(Session.Find(Of Control)(screen, "prcFastReport"))
+        Return String.Join(vbLf, texts)
+    End Function
     Private Shared Sub Exec(sql As String)
         With JS_SVR
             .SqlCmdType = CommandType.Text

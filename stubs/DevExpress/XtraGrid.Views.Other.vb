@@ -296,7 +296,8 @@ Namespace DevExpress.XtraGrid.Views.BandedGrid
             Return l
         End Function
 
-        ' The shown columns: band by band (leaf bands in order), each band's columns in order.
+        ' The shown columns: band by band (leaf bands in order), each band's columns in order; a column whose band is not
+        ' (yet) in the view keeps its place.
         Public Overrides Sub LayoutChanged()
             If Bands IsNot Nothing AndAlso Bands.Count > 0 AndAlso m_updateCount = 0 Then
                 Dim order As New List(Of GridColumn)
@@ -307,7 +308,7 @@ Namespace DevExpress.XtraGrid.Views.BandedGrid
                     Next
                 Next
                 For Each c As GridColumn In m_visibleCols
-                    If Not TypeOf c Is BandedGridColumn OrElse CType(c, BandedGridColumn).OwnerBand Is Nothing Then order.Add(c)
+                    If Not TypeOf c Is BandedGridColumn OrElse CType(c, BandedGridColumn).OwnerBand Is Nothing OrElse CType(c, BandedGridColumn).OwnerBand.View IsNot Me Then order.Add(c)
                 Next
                 If Not order.SequenceEqual(m_visibleCols) Then
                     m_visibleCols.Clear()
