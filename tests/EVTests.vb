@@ -118,7 +118,7 @@ Public Class EVTests
 
         Dim trial = ReportGrid("EV31")
         Dim row = Enumerable.Range(0, trial.RowCount).Single(Function(i) CStr(trial.GetRowCellValue(i, "InvSeri")) = Seri)
-        Assert.Equal("Cuối kỳ", trial.Columns("InvCountE").OwnerBand.Caption)
+        Assert.Equal("Cuối kỳ", CType(trial.Columns("InvCountE"), DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn).OwnerBand.Caption)
         Assert.True(trial.Columns("InvCountE").Visible)
         Assert.Equal({2, 1, 1, 0, 48, 3}, {"iCount", "iUsed", "iDel", "iCancel", "InvCountE", "InvNo1E"}.Select(Function(c) CInt(trial.GetRowCellValue(row, c))))
         Assert.Equal("1", CStr(trial.GetRowCellValue(row, "InvDel")))
@@ -162,6 +162,39 @@ Public Class EVTests
         Assert.Contains("Hàng bán", text)
         Assert.Contains("Ký hiệu " & Seri, text)
         Assert.Matches("Tổng cộng tiền thanh toán: 1[.,]?100", text)
+    End Sub
+
+    <Fact>
+    Public Sub InvList_CopiesADistributionUnderANewSeriesAndDeletesIt()
+        Distribution("EVC" & Seri.Substring(1, 4), 1, 20)
+        Exec("DELETE FROM EV_tblInvList WHERE InvID = 'EVC1'")
+        Dim screen = Session.Open("EVA")
+        Dim grid = Session.Find(Of GridView)(screen, "dgvList")
+        grid.FocusedRowHandle = Enumerable.Range(0, grid.RowCount).Single(Function(i) CStr(grid.GetRowCellValue(i, "InvSeri")) = Seri)
+        Session.Find(Of JS_Button)(screen, "btnAdd").MenuStrip.Items("mnuCopy").PerformClick()
+        Session.Enter(screen, "txtInvID", "EVC1")
+        Session.Enter(screen, "txtInvSeri", Seri & "C")
+        Session.Press(screen, "btnSave")
+        Assert.Equal({"20|" & JS_BranchID}, Rows("SELECT CONCAT(InvNo2, '|', BranchID) FROM EV_tblInvList WHERE InvID = 'EVC1'"))
+        Using Session.Answer(DialogResult.Yes)
+            Session.Press(screen, "btnDel")
+        End Using
+        Assert.Empty(Rows("SELECT InvID FROM EV_tblInvList WHERE InvID = 'EVC1'"))
+    End Sub
+
+    <Fact>
+    Public Sub InvoiceDel_ListsOnlyThePickedBranchesCancelledInvoices()
+        Dim voucher = NewVoucher()
+        Exec("INSERT INTO EV_tblInvoice (EVMRowID, GAMRowID, BranchID, InvForm, InvSeri, InvNo, InvDate, InvStatus, DesNoted, DesDate) VALUES ('" & voucher & "', '" & voucher & "', '" & JS_BranchID & "', '1', '" & Seri & "', 4, CURDATE(), 2, 'Hủy thử', CURDATE())")
+        Dim seen = Function(branch As String)
+                       Dim screen = Session.Open("EV36")
+                       Session.Enter(screen, "txtID", branch)
+                       Session.Press(screen, "btnGrid")
+                       Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
+                       Return Enumerable.Range(0, grid.RowCount).Count(Function(i) CStr(grid.GetRowCellValue(i, "InvSeri")) = Seri)
+                   End Function
+        Assert.Equal(1, seen(JS_BranchID))
+        Assert.Equal(0, seen("CN99"))
     End Sub
 
 #Region "Helpers"

@@ -189,6 +189,14 @@ BEGIN
     CALL EV_spOutput(OutputName, 'EV_prtInvoice2');
 END //
 
+-- The report's branch picker (AP_ucBranch: CZ_tblPrintListed, list ADB, under the report's SessionID): a branch is
+-- in when none is picked, when it is picked, or when it is '' (a distribution common to every branch).
+CREATE FUNCTION EV_fnBranchPicked(SessionID VARCHAR(20), BranchID VARCHAR(10)) RETURNS BOOLEAN READS SQL DATA
+BEGIN
+    RETURN BranchID = '' OR NOT EXISTS (SELECT 1 FROM CZ_tblPrintListed p WHERE p.SessionID = SessionID AND p.ListID = 'ADB' AND p.PrintID <> '')
+        OR EXISTS (SELECT 1 FROM CZ_tblPrintListed p WHERE p.SessionID = SessionID AND p.ListID = 'ADB' AND p.PrintID = BranchID);
+END //
+
 -- Use of each distribution: numbers open at the start (B), registered in the period (A), used (issued, deleted
 -- with a replacement, cancelled without one) and open at the end (E). IsBranch groups by branch.
 CREATE PROCEDURE EV_rptInvoiceTrial(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN,
@@ -201,7 +209,7 @@ BEGIN
            (SELECT IFNULL(MAX(i.InvNo), 0) FROM EV_tblInvoice i WHERE i.InvID = l.InvID AND i.InvStatus >= 1 AND i.InvDate < Date1) AS LastB,
            (SELECT IFNULL(MAX(i.InvNo), 0) FROM EV_tblInvoice i WHERE i.InvID = l.InvID AND i.InvStatus >= 1 AND i.InvDate <= Date2) AS LastE
       FROM EV_tblInvList l
-     WHERE l.BegDate IS NULL OR l.BegDate <= Date2;
+     WHERE (l.BegDate IS NULL OR l.BegDate <= Date2) AND EV_fnBranchPicked(SessionID, l.BranchID);
     DROP TEMPORARY TABLE IF EXISTS EV_tmpOut;
     CREATE TEMPORARY TABLE EV_tmpOut AS
     SELECT u.BranchID, u.InvType, u.InvForm, u.InvSeri,
@@ -252,7 +260,7 @@ END //
 CREATE PROCEDURE EV_rptInvoiceList(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN,
     IN OutputName VARCHAR(100))
 BEGIN
-    CALL EV_spReport_Rows(Date1, Date2, IsBranch, 0);
+    CALL EV_spReport_Rows(SessionID, Date1, Date2, IsBranch, 0);
     CALL EV_spReport_Output(OutputName, 'InvoiceList', IsReturn);
 END //
 
@@ -260,12 +268,12 @@ END //
 CREATE PROCEDURE EV_rptInvoiceDel(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN,
     IN OutputName VARCHAR(100))
 BEGIN
-    CALL EV_spReport_Rows(Date1, Date2, IsBranch, 1);
+    CALL EV_spReport_Rows(SessionID, Date1, Date2, IsBranch, 1);
     CALL EV_spReport_Output(OutputName, 'InvoiceDel', IsReturn);
 END //
 
 -- EV_tmpOut: one row an invoice, issued (IsDel 0) or cancelled (IsDel 1) between Date1 and Date2.
-CREATE PROCEDURE EV_spReport_Rows(IN Date1 DATE, IN Date2 DATE, IN IsBranch BOOLEAN, IN IsDel BOOLEAN)
+CREATE PROCEDURE EV_spReport_Rows(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN IsBranch BOOLEAN, IN IsDel BOOLEAN)
 BEGIN
     DROP TEMPORARY TABLE IF EXISTS EV_tmpOut;
     CREATE TEMPORARY TABLE EV_tmpOut AS
@@ -281,6 +289,7 @@ BEGIN
       LEFT JOIN GA_tblEntry e ON e.MRowID = i.GAMRowID
       LEFT JOIN CL_tblObjectList o ON o.ObjectID = e.ObjectID
      WHERE IF(IsDel, i.InvStatus >= 2 AND i.DesDate BETWEEN Date1 AND Date2, i.InvStatus >= 1 AND i.InvDate BETWEEN Date1 AND Date2)
+       AND EV_fnBranchPicked(SessionID, i.BranchID)
      ORDER BY IF(IsBranch, i.BranchID, ''), i.InvForm, i.InvSeri, i.InvNo;
 END //
 
