@@ -320,7 +320,7 @@ Public Class EVTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        If Service IsNot Nothing AndAlso Not Service.HasExited Then Service.Kill()
+        If Service IsNot Nothing AndAlso Not Service.HasExited Then Service.Kill() : Service.WaitForExit()
         For Each f In Application.OpenForms.Cast(Of Form).ToArray()
             If TypeOf f Is Welvotro.frmMain Then f.Dispose()
         Next
