@@ -178,3 +178,83 @@ BEGIN
 END //
 
 DELIMITER ;
+
+DELIMITER //
+
+-- The lines that settle the debt documents picked in AP_frmDebtBal (CZ_tblSelectedList under SessionID, MRowID = DebtID): each
+-- document's balance on its own account, before VAT (CB_clsRequire.RefLoad; the screen recalculates the amounts).
+CREATE PROCEDURE CB_spRequireDetail_Debt(IN SessionID VARCHAR(20), IN TransID VARCHAR(10))
+BEGIN
+    SELECT '' AS RowID, l.DebtAcctID AS AccountID, l.DebtObjID, IFNULL(o.ObjectName1, '') AS DebtObjName, l.DebtID, l.RefID, l.OrglID,
+           l.OrglRate, ABS(IF(IFNULL(b.OrglBal, 0) = 0, IFNULL(b.BaseBal, 0), b.OrglBal)) AS OrglAmt1, ABS(IFNULL(b.BaseBal, 0)) AS BaseAmt1,
+           '' AS VatID, 0.0 AS OrglAmt2, 0.0 AS BaseAmt2, ABS(IF(IFNULL(b.OrglBal, 0) = 0, IFNULL(b.BaseBal, 0), b.OrglBal)) AS OrglAmt,
+           ABS(IFNULL(b.BaseBal, 0)) AS BaseAmt, l.ProjID, '' AS JobID, '' AS CostID, '' AS InvName, '' AS InvAddr, '' AS InvCode,
+           l.InvSeri, l.InvNo, l.InvDate, l.InvRemark, '' AS InvMode, 0 AS IsImpInv, CONCAT(IF(TransID = 'DR', 'Thu ', 'Trả '), l.RefID) AS Remark1,
+           '' AS Remark2, ROW_NUMBER() OVER (ORDER BY l.DebtDate, l.RefID) AS iRow, 0 AS iLocked
+      FROM CZ_tblSelectedList s
+      JOIN DM_tblDebtList l ON l.DebtID = s.MRowID
+      LEFT JOIN DM_tblDebtBal b ON b.DebtID = l.DebtID
+      LEFT JOIN CL_tblObjectList o ON o.ObjectID = l.DebtObjID
+     WHERE s.SessionID = SessionID
+     ORDER BY l.DebtDate, l.RefID;
+END //
+
+-- The lines of the Excel sheet that AP_ImportExcel saved as z<OutputName>_CB_tmpRequireDetail (AccountID, DebtObjID, OrglAmt1,
+-- BaseAmt1, VatID, BaseAmt2, Remark1), added to the request's lines.
+CREATE PROCEDURE CB_spRequireDetail_Imp(IN OutputName VARCHAR(100))
+BEGIN
+    SET @CB_sql = CONCAT('SELECT '''' AS RowID, s.AccountID, s.DebtObjID, IFNULL(o.ObjectName1, '''') AS DebtObjName, '''' AS DebtID, ',
+        '''VND'' AS OrglID, 1.0 AS OrglRate, CAST(s.OrglAmt1 AS DECIMAL(18,4)) AS OrglAmt1, CAST(s.BaseAmt1 AS DECIMAL(18,4)) AS BaseAmt1, ',
+        'IFNULL(s.VatID, '''') AS VatID, CAST(s.BaseAmt2 AS DECIMAL(18,4)) AS OrglAmt2, CAST(s.BaseAmt2 AS DECIMAL(18,4)) AS BaseAmt2, ',
+        'CAST(s.OrglAmt1 AS DECIMAL(18,4)) + CAST(s.BaseAmt2 AS DECIMAL(18,4)) AS OrglAmt, CAST(s.BaseAmt1 AS DECIMAL(18,4)) + CAST(s.BaseAmt2 AS DECIMAL(18,4)) AS BaseAmt, ',
+        ''''' AS ProjID, '''' AS JobID, '''' AS CostID, IFNULL(s.Remark1, '''') AS Remark1, 0 AS iLocked FROM `',
+        REPLACE(CONCAT('z', IFNULL(OutputName, ''), '_CB_tmpRequireDetail'), '`', '``'), '` s LEFT JOIN CL_tblObjectList o ON o.ObjectID = s.DebtObjID');
+    PREPARE CB_stmt FROM @CB_sql;
+    EXECUTE CB_stmt;
+    DEALLOCATE PREPARE CB_stmt;
+END //
+
+-- The state of the requests of TransID (DP payment, DR collection): each request's amount, what the vouchers that took it over have paid
+-- or collected by Date2 (their lines that carry its PRMRowID), and what remains. iPR 1: the requests still open at Date2; 2: those
+-- made in the period; 3: those not closed. ObjectID, PRID: '' all, '<Listed>' those picked (CZ_tblPrintListed CLO, PR), else that
+-- one; the branches picked (ADB) when any. Writes z<OutputName>_CB_tmp<Name>1 and 2 (CB_rptDPTrial, CB_rptDRTrial).
+CREATE PROCEDURE CB_spRequire_Trial(IN TransID VARCHAR(10), IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN ObjectID VARCHAR(50),
+    IN PRID VARCHAR(50), IN iPR TINYINT, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100), IN Name VARCHAR(50))
+BEGIN
+    DROP TEMPORARY TABLE IF EXISTS CB_tmpOut;
+    CREATE TEMPORARY TABLE CB_tmpOut AS
+    SELECT r.*, r.BaseAmtDP - r.BaseAmtCP AS BaseAmtRM, r.OrglAmtDP - r.OrglAmtCP AS OrglAmtRM
+      FROM (SELECT q.MRowID, q.TransID, q.BranchID, q.ObjectID, q.DocumentID, q.DocumentDate, q.RequireDate, q.Memo1, q.OrglID, q.OrglRate,
+                   q.BaseAmt AS BaseAmtDP, q.OrglAmt AS OrglAmtDP,
+                   IFNULL((SELECT SUM(d.Debit + d.Credit) FROM GA_tblEntryDetail d JOIN GA_tblEntry e ON e.MRowID = d.MRowID
+                            WHERE d.PRMRowID = q.MRowID AND d.PRDRowID <> '' AND d.SessionID = '' AND e.DocumentDate <= Date2), 0) AS BaseAmtCP,
+                   IFNULL((SELECT SUM(d.OrglAmt) FROM GA_tblEntryDetail d JOIN GA_tblEntry e ON e.MRowID = d.MRowID
+                            WHERE d.PRMRowID = q.MRowID AND d.PRDRowID <> '' AND d.SessionID = '' AND e.DocumentDate <= Date2), 0) AS OrglAmtCP,
+                   IFNULL(o.ObjectName1, '') AS ObjectName1, q.iClosed, q.CreatorID, q.CreatedDate
+              FROM CB_tblRequire q
+              LEFT JOIN CL_tblObjectList o ON o.ObjectID = q.ObjectID
+             WHERE q.TransID = TransID AND q.DocumentDate <= Date2 AND (iPR <> 2 OR q.DocumentDate >= Date1) AND (iPR <> 3 OR q.iClosed <> 2)
+               AND (IFNULL(ObjectID, '') = '' OR q.ObjectID = ObjectID OR (ObjectID = '<Listed>' AND q.ObjectID IN
+                    (SELECT p.PrintID FROM CZ_tblPrintListed p WHERE p.SessionID = SessionID AND p.ListID = 'CLO')))
+               AND (IFNULL(PRID, '') = '' OR q.DocumentID = PRID OR (PRID = '<Listed>' AND q.DocumentID IN
+                    (SELECT p.PrintID FROM CZ_tblPrintListed p WHERE p.SessionID = SessionID AND p.ListID = 'PR')))
+               AND (NOT EXISTS (SELECT 1 FROM CZ_tblPrintListed p WHERE p.SessionID = SessionID AND p.ListID = 'ADB' AND p.PrintID NOT IN ('', '<Listed>'))
+                    OR q.BranchID IN (SELECT p.PrintID FROM CZ_tblPrintListed p WHERE p.SessionID = SessionID AND p.ListID = 'ADB'))) r
+     WHERE iPR <> 1 OR r.BaseAmtDP <> r.BaseAmtCP
+     ORDER BY r.ObjectID, r.DocumentDate, r.DocumentID;
+    CALL CB_spCash_Output(OutputName, Name, IsReturn);
+END //
+
+CREATE PROCEDURE CB_rptDPTrial(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN ObjectID VARCHAR(50), IN PRID VARCHAR(50),
+    IN iPR TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
+BEGIN
+    CALL CB_spRequire_Trial('DP', SessionID, Date1, Date2, ObjectID, PRID, iPR, IsReturn, OutputName, 'DPTrial');
+END //
+
+CREATE PROCEDURE CB_rptDRTrial(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN ObjectID VARCHAR(50), IN PRID VARCHAR(50),
+    IN iPR TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
+BEGIN
+    CALL CB_spRequire_Trial('DR', SessionID, Date1, Date2, ObjectID, PRID, iPR, IsReturn, OutputName, 'DRTrial');
+END //
+
+DELIMITER ;

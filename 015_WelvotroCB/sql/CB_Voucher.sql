@@ -163,3 +163,26 @@ BEGIN
 END //
 
 DELIMITER ;
+
+DELIMITER //
+
+-- The voucher lines of the Excel sheet that AP_ImportExcel saved as z<OutputName>_CB_tmpVoucherDetail (AccountID, Debit, Credit,
+-- DebtObjID, Remark1), in GA_spEntryDetail_Load's columns: they take the place of the voucher's lines (CB_clsVoucher.DetailExcel).
+CREATE PROCEDURE CB_spVoucherDetail_Imp(IN OutputName VARCHAR(100))
+BEGIN
+    SET @CB_sql = CONCAT('SELECT '''' AS RowID, '''' AS MRowID, s.AccountID, IFNULL(a.AccountName1, '''') AS AccountName1, IFNULL(a.iAccount, 9) AS iAccount, ',
+        'CAST(IFNULL(s.Debit, 0) AS DECIMAL(18,4)) AS Debit, CAST(IFNULL(s.Credit, 0) AS DECIMAL(18,4)) AS Credit, ',
+        'CAST(IFNULL(s.Debit, 0) AS DECIMAL(18,4)) + CAST(IFNULL(s.Credit, 0) AS DECIMAL(18,4)) AS OrglAmt, IFNULL(s.DebtObjID, '''') AS DebtObjID, ',
+        'IFNULL(o.ObjectName1, '''') AS DebtObjName, '''' AS DebtID, '''' AS RefID, ''VND'' AS OrglID, 1.0 AS OrglRate, '''' AS ProjID, '''' AS JobID, ',
+        ''''' AS JobName1, '''' AS CostID, '''' AS CostName1, IFNULL(s.Remark1, '''') AS Remark1, '''' AS Remark2, ''1'' AS OffsetID, '''' AS VatID, ',
+        ''''' AS VatAcctID, 0.0 AS BaseAmtBefVat, 0.0 AS BaseAmtVat, 0.0 AS BaseAmtAftVat, '''' AS InvName, '''' AS InvAddr, '''' AS InvForm, ',
+        ''''' AS InvSeri, '''' AS InvNo, NULL AS InvDate, '''' AS InvCode, '''' AS InvRemark, '''' AS InvMode, 0 AS InvRank, 0 AS IsImpInv, ',
+        ''''' AS CFID, '''' AS BankNo, '''' AS BankRowID, '''' AS PRDRowID, '''' AS PRMRowID, ROW_NUMBER() OVER () AS iRow, 0 AS iLocked FROM `',
+        REPLACE(CONCAT('z', IFNULL(OutputName, ''), '_CB_tmpVoucherDetail'), '`', '``'), '` s LEFT JOIN CL_tblAccountList a ON a.AccountID = s.AccountID ',
+        'LEFT JOIN CL_tblObjectList o ON o.ObjectID = s.DebtObjID');
+    PREPARE CB_stmt FROM @CB_sql;
+    EXECUTE CB_stmt;
+    DEALLOCATE PREPARE CB_stmt;
+END //
+
+DELIMITER ;
