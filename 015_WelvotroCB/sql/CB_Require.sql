@@ -142,7 +142,8 @@ BEGIN
      ORDER BY d.iRow;
 END //
 
--- Stages one line of a save under SessionID; a new line gets its key here.
+-- Stages one line of a save under SessionID; a new line gets its key here. The blank line the grid keeps last (no account, no amount,
+-- which the screen's check passes over) is not staged.
 CREATE PROCEDURE CB_spRequireDetail_Save1(IN SessionID VARCHAR(20), IN RowID VARCHAR(20), IN AccountID VARCHAR(50), IN DebtObjID VARCHAR(50),
     IN DebtID VARCHAR(50), IN OrglID VARCHAR(10), IN OrglRate DECIMAL(18,4), IN OrglAmt1 DECIMAL(18,4), IN BaseAmt1 DECIMAL(18,4),
     IN VatID VARCHAR(20), IN OrglAmt2 DECIMAL(18,4), IN BaseAmt2 DECIMAL(18,4), IN OrglAmt DECIMAL(18,4), IN BaseAmt DECIMAL(18,4),
@@ -152,6 +153,7 @@ CREATE PROCEDURE CB_spRequireDetail_Save1(IN SessionID VARCHAR(20), IN RowID VAR
 BEGIN
     DECLARE vID VARCHAR(20) DEFAULT IFNULL(RowID, '');
     IF vID = '' THEN SET vID = LEFT(REPLACE(UUID(), '-', ''), 20); END IF;
+    IF IFNULL(AccountID, '') <> '' OR IFNULL(BaseAmt, 0) <> 0 THEN
     REPLACE INTO CB_tblRequireDetail (RowID, MRowID, SessionID, AccountID, DebtObjID, DebtID, OrglID, OrglRate, OrglAmt1, BaseAmt1, VatID,
         OrglAmt2, BaseAmt2, OrglAmt, BaseAmt, ProjID, JobID, CostID, InvName, InvAddr, InvCode, InvSeri, InvNo, InvDate, InvRemark,
         InvMode, IsImpInv, Remark1, Remark2, iRow)
@@ -160,6 +162,7 @@ BEGIN
         IFNULL(BaseAmt, 0), IFNULL(ProjID, ''), IFNULL(JobID, ''), IFNULL(CostID, ''), IFNULL(InvName, ''), IFNULL(InvAddr, ''),
         IFNULL(InvCode, ''), IFNULL(InvSeri, ''), IFNULL(InvNo, ''), InvDate, IFNULL(InvRemark, ''), IFNULL(InvMode, ''),
         IFNULL(IsImpInv, 0), IFNULL(Remark1, ''), IFNULL(Remark2, ''), IFNULL(iRow, 0));
+    END IF;
 END //
 
 -- The print rows of the requests picked under SessionID (CZ_tblSelectedList, Func.ListPrt): z<OutputName>_CB_tmpRequire.
@@ -216,8 +219,8 @@ END //
 
 -- The state of the requests of TransID (DP payment, DR collection): each request's amount, what the vouchers that took it over have paid
 -- or collected by Date2 (their lines that carry its PRMRowID), and what remains. iPR 1: the requests still open at Date2; 2: those
--- made in the period; 3: those not closed. ObjectID, PRID: '' all, '<Listed>' those picked (CZ_tblPrintListed CLO, PR), else that
--- one; the branches picked (ADB) when any. Writes z<OutputName>_CB_tmp<Name>1 and 2 (CB_rptDPTrial, CB_rptDRTrial).
+-- made in the period; 3: those not closed. ObjectID, PRID: '<Listed>' those picked (CZ_tblPrintListed CLO, PR), else a LIKE pattern
+-- ('%' all); the branches typed or picked (ADB) when any. Writes z<OutputName>_CB_tmp<Name>1 and 2 (CB_rptDPTrial, CB_rptDRTrial).
 CREATE PROCEDURE CB_spRequire_Trial(IN TransID VARCHAR(10), IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN ObjectID VARCHAR(50),
     IN PRID VARCHAR(50), IN iPR TINYINT, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100), IN Name VARCHAR(50))
 BEGIN
@@ -234,12 +237,13 @@ BEGIN
               FROM CB_tblRequire q
               LEFT JOIN CL_tblObjectList o ON o.ObjectID = q.ObjectID
              WHERE q.TransID = TransID AND q.DocumentDate <= Date2 AND (iPR <> 2 OR q.DocumentDate >= Date1) AND (iPR <> 3 OR q.iClosed <> 2)
-               AND (IFNULL(ObjectID, '') = '' OR q.ObjectID = ObjectID OR (ObjectID = '<Listed>' AND q.ObjectID IN
+               AND (IFNULL(ObjectID, '') = '' OR q.ObjectID LIKE ObjectID OR (ObjectID = '<Listed>' AND q.ObjectID IN
                     (SELECT p.PrintID FROM CZ_tblPrintListed p WHERE p.SessionID = SessionID AND p.ListID = 'CLO')))
-               AND (IFNULL(PRID, '') = '' OR q.DocumentID = PRID OR (PRID = '<Listed>' AND q.DocumentID IN
+               AND (IFNULL(PRID, '') = '' OR q.DocumentID LIKE PRID OR (PRID = '<Listed>' AND q.DocumentID IN
                     (SELECT p.PrintID FROM CZ_tblPrintListed p WHERE p.SessionID = SessionID AND p.ListID = 'PR')))
                AND (NOT EXISTS (SELECT 1 FROM CZ_tblPrintListed p WHERE p.SessionID = SessionID AND p.ListID = 'ADB' AND p.PrintID NOT IN ('', '<Listed>'))
-                    OR q.BranchID IN (SELECT p.PrintID FROM CZ_tblPrintListed p WHERE p.SessionID = SessionID AND p.ListID = 'ADB'))) r
+                    OR EXISTS (SELECT 1 FROM CZ_tblPrintListed p WHERE p.SessionID = SessionID AND p.ListID = 'ADB'
+                                  AND q.BranchID LIKE REPLACE(p.PrintID, '*', '%')))) r
      WHERE iPR <> 1 OR r.BaseAmtDP <> r.BaseAmtCP
      ORDER BY r.ObjectID, r.DocumentDate, r.DocumentID;
     CALL CB_spCash_Output(OutputName, Name, IsReturn);

@@ -455,6 +455,7 @@ L0:
         If frmImportExcel.ShowDialog = DialogResult.OK Then
             JS_WaitFormShow()
             List.DetailExcel()
+            Calc.OrglID = cmbOrglID.Text : Calc.OrglRate = nudOrglRate.Value
             For Each Row As DataRow In List.DetailData.Rows
                 ' Imported lines are recalculated before both grids are rebound to the same detail
                 ' table.

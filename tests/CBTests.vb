@@ -1,0 +1,261 @@
+Imports DevExpress.XtraGrid.Views.Grid
+Imports Welvotro.AP
+
+' CB's requests (DP, DR), its reports (CB01-CB82) and the revaluation of a foreign-currency cash account (CBAJ), driven from the menu.
+<Collection("Program")>
+Public Class CBTests
+    Private Const Cash = "111T9B", Forg = "1112T9B", Cost = "T9B642", Debt = "T9B331", Obj = "T9BO"
+
+    Private Shared Sub Exec(sql As String)
+        With JS_SVR
+            .SqlCmdType = CommandType.Text
+            .SqlText = sql
+            .SqlParaClear()
+            .ExecNonTrans()
+        End With
+    End Sub
+
+    Private Shared Function Rows(sql As String) As String()
+        With JS_SVR
+            .SqlCmdType = CommandType.Text
+            .SqlText = sql
+            .SqlParaClear()
+            Return .ReturnDataTable().Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray()
+        End With
+    End Function
+
+    Private Shared Sub OnDialog(Of T As Form)(work As Action(Of T), open As Action)
+        Dim failed As Exception = Nothing
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   Dim f = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible)
+                                   If f Is Nothing Then Return
+                                   timer.Stop()
+                                   Try
+                                       work(f)
+                                   Catch ex As Exception
+                                       failed = ex
+                                   End Try
+                                   If f.Visible AndAlso f.Modal AndAlso f.DialogResult = DialogResult.None Then f.DialogResult = DialogResult.Cancel
+                               End Sub
+        timer.Start()
+        open()
+        timer.Dispose()
+        If failed IsNot Nothing Then Throw failed
+    End Sub
+
+    ' Clicks the screen's own button of that name (one in the tools flyout), as the user does.
+    Private Shared Sub Click(screen As Form, field As String)
+        Dim button = CType(screen.GetType().GetProperty(field, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(screen), Control)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(button, {EventArgs.Empty})
+    End Sub
+
+    Private Shared Sub Save(screen As Form)
+        Using Session.Answer(DialogResult.Cancel)
+            Session.Press(screen, "btnSave")
+        End Using
+    End Sub
+
+    Private Shared Function Column(grid As GridView, field As String) As String()
+        Return Enumerable.Range(0, grid.RowCount).Select(Function(i) grid.GetRowCellValue(i, field)).
+            Select(Function(v) If(TypeOf v Is Decimal OrElse TypeOf v Is Double, CDec(v).ToString("0"), CStr(v))).ToArray()
+    End Function
+
+    Private Shared Sub Clear()
+        Exec("INSERT IGNORE INTO CL_tblForgList (ForgID, ForgName, FixedRate) VALUES ('VND', 'Việt Nam đồng', 1), ('USD', 'Đô la Mỹ', 24000)")
+        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount, OrglID) VALUES ('" & Cash & "', 'Tiền mặt thử', 1, 'VND'), " &
+             "('" & Forg & "', 'Ngoại tệ thử', 1, 'USD'), ('" & Cost & "', 'Chi phí thử', 7, ''), ('" & Debt & "', 'Phải trả thử', 3, ''), ('413T9B', 'Chênh lệch tỉ giá thử', 4, '')")
+        Exec("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, StaffID, IsCustomer, IsEmployee, OrglID) VALUES ('" & Obj & "', 'Đối tượng CB thử', '" & Obj & "', 1, 1, 'VND')")
+        Exec("INSERT IGNORE INTO CL_tblPRTypeList (PRTypeID, PRTypeName1, iPRType, CFID) VALUES ('T9BR', 'Thu CB', 1, ''), ('T9BP', 'Chi CB', 2, ''), ('T9BE', 'Đánh giá lại', 3, '60')")
+        Exec("INSERT IGNORE INTO CL_tblProjectList (ProjectID, ProjectName1) VALUES ('T9BJ', 'Dự án thử')")
+        Exec("DELETE FROM GA_tblEntryDetail WHERE AccountID IN ('" & Cash & "', '" & Forg & "', '" & Cost & "', '" & Debt & "') OR MRowID LIKE 'T9B%'")
+        For Each t In {"GA_tblEntryDetail", "GA_tblEntryDev", "GA_tblEntry", "CB_tblVoucher"}
+            Exec("DELETE FROM " & t & " WHERE MRowID IN (SELECT MRowID FROM CB_tblVoucher WHERE CashAcctID IN ('" & Cash & "', '" & Forg & "')) OR MRowID LIKE 'T9B%'")
+        Next
+        Exec("DELETE FROM CB_tblRequireDetail WHERE MRowID IN (SELECT MRowID FROM CB_tblRequire WHERE ObjectID = '" & Obj & "') OR MRowID LIKE 'T9B%'")
+        Exec("DELETE FROM CB_tblRequire WHERE ObjectID = '" & Obj & "' OR MRowID LIKE 'T9B%'")
+        Exec("DELETE FROM DM_tblDebtList WHERE DebtID LIKE 'T9B%'")
+        Exec("DELETE FROM DM_tblDebtBal WHERE DebtID LIKE 'T9B%'")
+        JS_dtAcct = Nothing : JS_dtObject = Nothing
+    End Sub
+
+    ' A saved cash voucher (as CB_spVoucher_Save leaves it) of the days before today: the cash line and the cost line on the other side;
+    ' prMRowID marks the cost line as taking over that request.
+    Private Shared Sub Voucher(mRowID As String, transID As String, days As Integer, amount As Decimal, Optional prMRowID As String = "")
+        Dim receipt = transID.EndsWith("R")
+        Exec("INSERT INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, TransID, BranchID, ObjectID, PRTypeID, ProjID, Memo1) VALUES ('" & mRowID & "', 'T9B-" &
+             mRowID.Substring(3) & "', DATE_SUB(CURDATE(), INTERVAL " & days & " DAY), '" & transID & "', '" & JS_BranchID & "', '" & Obj & "', '" &
+             If(receipt, "T9BR", "T9BP") & "', 'T9BJ', 'Phiếu thử')")
+        Exec("INSERT INTO CB_tblVoucher (MRowID, CashAcctID, OrglAmt, BaseAmt) VALUES ('" & mRowID & "', '" & Cash & "', " & amount & ", " & amount & ")")
+        Exec("INSERT INTO GA_tblEntryDetail (RowID, MRowID, AccountID, Debit, Credit, OrglAmt, iRow) VALUES ('" & mRowID & "C', '" & mRowID & "', '" & Cash & "', " &
+             If(receipt, amount, 0) & ", " & If(receipt, 0, amount) & ", " & amount & ", 1)")
+        Exec("INSERT INTO GA_tblEntryDetail (RowID, MRowID, AccountID, Debit, Credit, OrglAmt, PRMRowID, PRDRowID, iRow) VALUES ('" & mRowID & "D', '" & mRowID & "', '" &
+             Cost & "', " & If(receipt, 0, amount) & ", " & If(receipt, amount, 0) & ", " & amount & ", '" & prMRowID & "', '" & If(prMRowID = "", "", prMRowID & "D") & "', 2)")
+    End Sub
+
+    ' A request of transID (DP, DR) for the object with one line of amount on the cost account.
+    Private Shared Sub Request(mRowID As String, transID As String, days As Integer, amount As Decimal)
+        Exec("INSERT INTO CB_tblRequire (MRowID, DocumentID, DocumentDate, RequireDate, Memo1, ObjectID, BranchID, TransID, OrglAmt, BaseAmt) VALUES ('" & mRowID & "', 'T9B-" &
+             mRowID.Substring(3) & "', DATE_SUB(CURDATE(), INTERVAL " & days & " DAY), CURDATE(), 'Đề nghị thử', '" & Obj & "', '" & JS_BranchID & "', '" & transID & "', " &
+             amount & ", " & amount & ")")
+        Exec("INSERT INTO CB_tblRequireDetail (RowID, MRowID, AccountID, DebtObjID, OrglAmt1, BaseAmt1, OrglAmt, BaseAmt, iRow) VALUES ('" & mRowID & "D', '" &
+             mRowID & "', '" & Cost & "', '" & Obj & "', " & amount & ", " & amount & ", " & amount & ", " & amount & ", 1)")
+    End Sub
+
+    ' A request of code in add, its header filled as the user fills it; F8 starts its first line for the whole amount.
+    Private Shared Function NewRequest(code As String, amount As Decimal) As Form
+        Dim screen = Session.Open(code)
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "cmbObjectID", Obj)
+        Session.Enter(screen, "cmbPRTypeID", If(code = "DP", "T9BP", "T9BR"))
+        Session.Enter(screen, "txtMemo1", "Đề nghị thử")
+        Session.Enter(screen, "nudOrglAmt", amount)
+        Return screen
+    End Function
+
+    ' The lines of the object's saved request of code (it is numbered on saving).
+    Private Shared Function Lines(code As String, Optional field As String = "CONCAT(d.AccountID, ' ', CAST(d.BaseAmt AS SIGNED))") As String()
+        Return Rows("SELECT " & field & " FROM CB_tblRequireDetail d JOIN CB_tblRequire q ON q.MRowID = d.MRowID WHERE q.ObjectID = '" & Obj & "' AND q.TransID = '" & code & "' ORDER BY d.iRow")
+    End Function
+
+    <Fact>
+    Public Sub PaymentRequest_SavesWithItsLineAndComesBackOnReopen()
+        Clear()
+        Dim screen = NewRequest("DP", 2500D)
+        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(screen, {New KeyEventArgs(Keys.F8)})
+        Session.Find(Of GridView)(screen, "dgvDetail").SetRowCellValue(0, "AccountID", Cost)
+        Save(screen)
+        Assert.Equal(1, CType(screen, JS_Form).iStatus)
+        Assert.Equal({Cost & " 2500"}, Lines("DP"))
+        Dim list = Session.Find(Of GridView)(Session.Open("DP"), "dgvList")
+        Dim row = Enumerable.Range(0, list.RowCount).Single(Function(i) CStr(list.GetRowCellValue(i, "ObjectID")) = Obj)
+        Assert.Equal({"Đề nghị thử", "2500"}, {CStr(list.GetRowCellValue(row, "Memo1")), CDec(list.GetRowCellValue(row, "BaseAmt")).ToString("0")})
+    End Sub
+
+    <Fact>
+    Public Sub RequestDebt_FromTheToolsTheTickedDebtBecomesTheCollectionRequestsLine()
+        Clear()
+        Exec("INSERT INTO DM_tblDebtList (DebtID, RefID, RefDate, DebtDate, DebtAcctID, DealObjID, DebtObjID, BranchID) VALUES ('T9BD1', 'T9B-HD1', CURDATE(), CURDATE(), '" &
+             Debt & "', '" & Obj & "', '" & Obj & "', '" & JS_BranchID & "')")
+        Exec("INSERT INTO GA_tblEntryDetail (RowID, MRowID, AccountID, Debit, DebtObjID, DebtID) VALUES ('T9BDB1', 'T9BDB1', '" & Debt & "', 1700, '" & Obj & "', 'T9BD1')")
+        Exec("INSERT INTO GA_tblEntry (MRowID, DocumentDate, TransID, BranchID) VALUES ('T9BDB1', CURDATE(), 'GJ', '" & JS_BranchID & "')")
+        Dim screen = NewRequest("DR", 1700D)
+        Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabDetail")
+        tabs.GetType().GetMethod("RaiseHeaderButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(tabs, {tabs.CustomHeaderButtons(0)})
+        OnDialog(Of AP_frmDebtBal)(Sub(f)
+                                       Dim list = Session.Find(Of JS_GridBand)(f, "dgvList")
+                                       list.CheckSelection.SelectRow(Enumerable.Range(0, list.RowCount).Single(Function(i) CStr(list.GetRowCellValue(i, "RefID")) = "T9B-HD1"), True)
+                                       Session.Press(f, "btnEdit")
+                                   End Sub, Sub() Click(screen, "btnRef"))
+        Save(screen)
+        Assert.Equal({Debt & " 1700"}, Lines("DR"))
+        Assert.Equal({"T9BD1"}, Lines("DR", "d.DebtID"))
+    End Sub
+
+    <Theory>
+    <InlineData("CB01", "DocumentID", "T9B-R1")>
+    <InlineData("CB02", "DocumentID", "T9B-P1")>
+    <InlineData("CB03", "BaseAmt", "2000 5000")>
+    <InlineData("CB04", "PRTypeID", "T9BP T9BR")>
+    <InlineData("CB05", "ProjID", "T9BJ T9BJ")>
+    <InlineData("CB11", "BaseAmtBal", "1000 -1000 4000")>
+    <InlineData("CB19", "BaseAmtOpen BaseAmtR BaseAmtP BaseAmtClose", "1000 5000 2000 4000")>
+    <InlineData("CB59", "BaseAmtNet", "-2000 5000")>
+    Public Sub Report_ShowsTheCashVouchersOfThePeriodOnItsGrid(code As String, fields As String, expected As String)
+        Clear()
+        Voucher("T9BO1", "CR", 40, 1000D) : Voucher("T9BR1", "CR", 0, 5000D) : Voucher("T9BP1", "CP", 0, 2000D)
+        Dim screen = Session.Open(code)
+        Session.Find(Of AP_PrintListed)(screen, "AP_AcctListed1").Text = Cash
+        Session.Find(Of AP_PrintListed)(screen, "AP_ProjListed1").Text = "T9BJ"
+        Session.Find(Of AP_PrintListed)(screen, "AP_ObjectListed1").Text = Obj
+        Session.Press(screen, "btnGrid")
+        Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
+        Assert.Equal(expected, String.Join(" ", fields.Split(" "c).SelectMany(Function(f) Column(grid, f))))
+    End Sub
+
+    <Fact>
+    Public Sub PaymentRequestState_ShowsWhatTheVouchersPaidAndWhatRemains()
+        Clear()
+        Request("T9BQ1", "DP", 0, 2500D) : Request("T9BQ2", "DP", 0, 900D) : Request("T9BQ3", "DP", 40, 300D)
+        Voucher("T9BP1", "CP", 0, 1000D, "T9BQ1") : Voucher("T9BP2", "CP", 0, 900D, "T9BQ2")
+        Dim screen = Session.Open("CB81")
+        Session.Find(Of AP_PrintListed)(screen, "AP_ObjectListed1").Text = Obj
+        Session.Press(screen, "btnGrid")
+        Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
+        ' Still open: the one partly paid and the older one; the one paid in full is left out.
+        Assert.Equal({"T9B-Q3", "T9B-Q1"}, Column(grid, "DocumentID"))
+        Assert.Equal({"0", "1000"}, Column(grid, "BaseAmtCP"))
+        Assert.Equal({"300", "1500"}, Column(grid, "BaseAmtRM"))
+        ' Made in the period: the two of this month, paid or not.
+        Session.Find(Of AP_Option3)(screen, "optDP").Value = 2
+        Session.Press(screen, "btnGrid")
+        Assert.Equal({"T9B-Q1", "T9B-Q2"}, Column(grid, "DocumentID"))
+    End Sub
+
+    <Fact>
+    Public Sub CollectionRequestState_PrintsItsRowsIntoThePreview()
+        Clear()
+        Request("T9BQ4", "DR", 0, 800D)
+        Voucher("T9BR1", "CR", 0, 500D, "T9BQ4")
+        Dim screen = Session.Open("CB82")
+        Session.Find(Of AP_PrintListed)(screen, "AP_ObjectListed1").Text = Obj
+        Session.Press(screen, "btnPrint")
+        Assert.Equal({"T9B-Q4 800 500 300"}, Rows("SELECT CONCAT(DocumentID, ' ', CAST(BaseAmtDP AS SIGNED), ' ', CAST(BaseAmtCP AS SIGNED), ' ', CAST(BaseAmtRM AS SIGNED)) " &
+                                                 "FROM `z" & JS_OutputName & "_CB_tmpDRTrial1`"))
+        Assert.Equal("CB82", screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single().ParaFR.ReportID)
+    End Sub
+
+    ' A receipt of 100 USD booked at 23,000; revalued at the rate entered, the difference is a receipt (gain) or a payment (loss).
+    <Theory>
+    <InlineData(24000, "CR", "100000 0")>
+    <InlineData(22500, "CP", "0 50000")>
+    Public Sub Evaluate_TheRateDifferenceIsSavedAsACashVoucherAgainst413(rate As Integer, transID As String, cashLine As String)
+        Clear()
+        Exec("INSERT INTO GA_tblEntry (MRowID, DocumentDate, TransID, BranchID) VALUES ('T9BU1', DATE_SUB(CURDATE(), INTERVAL 1 DAY), 'CR', '" & JS_BranchID & "')")
+        Exec("INSERT INTO GA_tblEntryDetail (RowID, MRowID, AccountID, Debit, OrglAmt, OrglID, OrglRate) VALUES ('T9BU1', 'T9BU1', '" & Forg & "', 2300000, 100, 'USD', 23000)")
+        Dim screen = Session.Open("CBAJ")
+        Session.Enter(screen, "cmbCashAcctID", Forg)
+        Session.Enter(screen, "nudOrglRate", CDec(rate))
+        Session.Enter(screen, "cmbPRTypeID", "T9BE")
+        Session.Press(screen, "btnAdd")
+        Save(screen)
+        Dim saved = Rows("SELECT CONCAT(e.TransID, ' ', d.AccountID, ' ', CAST(d.Debit AS SIGNED), ' ', CAST(d.Credit AS SIGNED)) FROM GA_tblEntry e JOIN CB_tblVoucher c ON c.MRowID = e.MRowID " &
+                         "JOIN GA_tblEntryDetail d ON d.MRowID = e.MRowID WHERE c.CashAcctID = '" & Forg & "' ORDER BY d.iRow")
+        Assert.Equal(2, saved.Length)
+        Assert.Equal(transID & " " & Forg & " " & cashLine, saved(0))
+        Assert.StartsWith(transID & " 413", saved(1))
+    End Sub
+
+    ' The sheet as AP_ImportExcel saves it (its dialog answered OK), read by the tools' Excel button.
+    Private Shared Sub Sheet(name As String, columns As String)
+        Exec("DROP TABLE IF EXISTS `z" & JS_OutputName & "_" & name & "`")
+        Exec("CREATE TABLE `z" & JS_OutputName & "_" & name & "` AS " & columns)
+    End Sub
+
+    <Fact>
+    Public Sub RequestExcel_TheSheetsLinesAreAddedToTheRequest()
+        Clear()
+        Sheet("CB_tmpRequireDetail", "SELECT '" & Cost & "' AS AccountID, '" & Obj & "' AS DebtObjID, 600 AS OrglAmt1, 600 AS BaseAmt1, '' AS VatID, 0 AS BaseAmt2, 'Từ Excel' AS Remark1")
+        Dim screen = NewRequest("DP", 600D)
+        Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabDetail")
+        tabs.GetType().GetMethod("RaiseHeaderButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(tabs, {tabs.CustomHeaderButtons(0)})
+        OnDialog(Of AP_ImportExcel)(Sub(f) f.DialogResult = DialogResult.OK, Sub() Click(screen, "btnExcel"))
+        Save(screen)
+        Assert.Equal({Cost & " 600"}, Lines("DP"))
+    End Sub
+
+    <Fact>
+    Public Sub VoucherExcel_TheSheetsLinesTakeThePlaceOfTheVouchersLines()
+        Clear()
+        Sheet("CB_tmpVoucherDetail", "SELECT '" & Cash & "' AS AccountID, 0 AS Debit, 400 AS Credit, '' AS DebtObjID, 'Chi' AS Remark1 UNION ALL " &
+                                     "SELECT '" & Cost & "', 400, 0, '" & Obj & "', 'Chi phí từ Excel'")
+        Dim screen = Session.Open("CR")
+        Session.Press(screen, "btnAdd")
+        Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabDetail")
+        tabs.GetType().GetMethod("RaiseHeaderButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(tabs, {tabs.CustomHeaderButtons(0)})
+        OnDialog(Of AP_ImportExcel)(Sub(f) f.DialogResult = DialogResult.OK, Sub() Click(screen, "btnExcel"))
+        Dim lines = Session.Find(Of GridView)(screen, "dgvDetail")
+        Assert.Equal({Cash, Cost}, Column(lines, "AccountID"))
+        Assert.Equal({"0", "400"}, Column(lines, "Debit"))
+    End Sub
+End Class
