@@ -10,12 +10,16 @@ CREATE TABLE CB_tblListUNC (
 DELIMITER //
 
 -- The voucher lines on a cash account (CB_tblSetup; without setup rows, 111*/112*) into the session table CB_tmpCash: Debit is a receipt, Credit a payment.
--- AccountID/ObjectID/ProjID '', '%' or '<Listed>' take all; Date1 NULL takes everything up to Date2.
-CREATE PROCEDURE CB_spCash_Lines(IN Date1 DATE, IN Date2 DATE, IN AccountID VARCHAR(50), IN ObjectID VARCHAR(50), IN ProjID VARCHAR(50), IN iData TINYINT)
+-- AccountID/ObjectID/ProjID '' or '%' take all, '<Listed>' those picked under SessionID (CZ_tblPrintListed CLA, CLO, CLR); the branches
+-- typed or picked (ADB) when any; Date1 NULL takes everything up to Date2.
+CREATE PROCEDURE CB_spCash_Lines(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN AccountID VARCHAR(50), IN ObjectID VARCHAR(50),
+    IN ProjID VARCHAR(50), IN iData TINYINT)
 BEGIN
-    DECLARE vAcct VARCHAR(51) DEFAULT IF(IFNULL(AccountID, '') IN ('', '%', '<Listed>'), '%', CONCAT(AccountID, '%'));
-    DECLARE vObj VARCHAR(50) DEFAULT IF(IFNULL(ObjectID, '') IN ('', '<Listed>'), '%', ObjectID);
-    DECLARE vProj VARCHAR(50) DEFAULT IF(IFNULL(ProjID, '') IN ('', '<Listed>'), '%', ProjID);
+    DECLARE vAcct VARCHAR(51) DEFAULT IF(IFNULL(AccountID, '') IN ('', '%'), '%', CONCAT(AccountID, '%'));
+    DECLARE vObj VARCHAR(50) DEFAULT IF(IFNULL(ObjectID, '') = '', '%', ObjectID);
+    DECLARE vProj VARCHAR(50) DEFAULT IF(IFNULL(ProjID, '') = '', '%', ProjID);
+    DECLARE vBranch BOOLEAN DEFAULT EXISTS (SELECT 1 FROM CZ_tblPrintListed p WHERE p.SessionID = IFNULL(SessionID, '') AND p.ListID = 'ADB'
+                                                AND p.PrintID NOT IN ('', '<Listed>'));
     DROP TEMPORARY TABLE IF EXISTS CB_tmpCash;
     CREATE TEMPORARY TABLE CB_tmpCash AS
     SELECT e.MRowID, e.DocumentID, e.DocumentDate, e.TransID, e.BranchID, e.Memo1, e.ObjectID, IFNULL(o.ObjectName1, '') AS ObjectName1,
@@ -30,7 +34,12 @@ BEGIN
       LEFT JOIN CL_tblAccountList a ON a.AccountID = d.AccountID
      WHERE (Date1 IS NULL OR e.DocumentDate >= Date1) AND e.DocumentDate <= Date2
        AND (IFNULL(iData, 0) = 0 OR e.iData = iData)
-       AND d.AccountID LIKE vAcct AND e.ObjectID LIKE vObj AND e.ProjID LIKE vProj
+       AND (d.AccountID LIKE vAcct OR vAcct = '<Listed>%') AND (e.ObjectID LIKE vObj OR vObj = '<Listed>') AND (e.ProjID LIKE vProj OR vProj = '<Listed>')
+       AND (vAcct <> '<Listed>%' OR d.AccountID IN (SELECT p.PrintID FROM CZ_tblPrintListed p WHERE p.SessionID = SessionID AND p.ListID = 'CLA'))
+       AND (vObj <> '<Listed>' OR e.ObjectID IN (SELECT p.PrintID FROM CZ_tblPrintListed p WHERE p.SessionID = SessionID AND p.ListID = 'CLO'))
+       AND (vProj <> '<Listed>' OR e.ProjID IN (SELECT p.PrintID FROM CZ_tblPrintListed p WHERE p.SessionID = SessionID AND p.ListID = 'CLR'))
+       AND (NOT vBranch OR EXISTS (SELECT 1 FROM CZ_tblPrintListed p WHERE p.SessionID = SessionID AND p.ListID = 'ADB'
+                                      AND e.BranchID LIKE REPLACE(p.PrintID, '*', '%')))
        AND (d.AccountID IN (SELECT s.AccountID FROM CB_tblSetup s)
             OR (NOT EXISTS (SELECT 1 FROM CB_tblSetup s2) AND (d.AccountID LIKE '111%' OR d.AccountID LIKE '112%')));
 END //
@@ -69,7 +78,7 @@ END //
 CREATE PROCEDURE CB_rptTranR(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN AccountID VARCHAR(50), IN ObjectID VARCHAR(50),
     IN iData TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    CALL CB_spCash_Lines(Date1, Date2, AccountID, ObjectID, '', iData);
+    CALL CB_spCash_Lines(SessionID, Date1, Date2, AccountID, ObjectID, '', iData);
     CALL CB_spCash_Tran(1, '');
     CALL CB_spCash_Output(OutputName, 'TranR', IsReturn);
 END //
@@ -77,7 +86,7 @@ END //
 CREATE PROCEDURE CB_rptTranP(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN AccountID VARCHAR(50), IN ObjectID VARCHAR(50),
     IN iData TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    CALL CB_spCash_Lines(Date1, Date2, AccountID, ObjectID, '', iData);
+    CALL CB_spCash_Lines(SessionID, Date1, Date2, AccountID, ObjectID, '', iData);
     CALL CB_spCash_Tran(2, '');
     CALL CB_spCash_Output(OutputName, 'TranP', IsReturn);
 END //
@@ -85,7 +94,7 @@ END //
 CREATE PROCEDURE CB_rptTranz(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN AccountID VARCHAR(50), IN ObjectID VARCHAR(50),
     IN iData TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    CALL CB_spCash_Lines(Date1, Date2, AccountID, ObjectID, '', iData);
+    CALL CB_spCash_Lines(SessionID, Date1, Date2, AccountID, ObjectID, '', iData);
     CALL CB_spCash_Tran(3, '');
     CALL CB_spCash_Output(OutputName, 'Tranz', IsReturn);
 END //
@@ -93,7 +102,7 @@ END //
 CREATE PROCEDURE CB_rptTranPR(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN AccountID VARCHAR(50),
     IN iData TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    CALL CB_spCash_Lines(Date1, Date2, AccountID, '', '', iData);
+    CALL CB_spCash_Lines(SessionID, Date1, Date2, AccountID, '', '', iData);
     CALL CB_spCash_Tran(3, 'PRType');
     CALL CB_spCash_Output(OutputName, 'TranPR', IsReturn);
 END //
@@ -101,7 +110,7 @@ END //
 CREATE PROCEDURE CB_rptProjPR(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN AccountID VARCHAR(50), IN ProjID VARCHAR(50),
     IN iData TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    CALL CB_spCash_Lines(Date1, Date2, AccountID, '', ProjID, iData);
+    CALL CB_spCash_Lines(SessionID, Date1, Date2, AccountID, '', ProjID, iData);
     CALL CB_spCash_Tran(3, 'Proj');
     CALL CB_spCash_Output(OutputName, 'ProjPR', IsReturn);
 END //
@@ -110,7 +119,7 @@ END //
 CREATE PROCEDURE CB_rptLedger(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN AccountID VARCHAR(50),
     IN iData TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    CALL CB_spCash_Lines(NULL, Date2, AccountID, '', '', iData);
+    CALL CB_spCash_Lines(SessionID, NULL, Date2, AccountID, '', '', iData);
     DROP TEMPORARY TABLE IF EXISTS CB_tmpOut;
     CREATE TEMPORARY TABLE CB_tmpOut AS
     SELECT g.AccountID, g.AccountName1, g.iRow, g.MRowID, g.TransID, g.DocumentID, g.DocumentDate, g.Memo1, g.ObjectID, g.ObjectName1,
@@ -133,7 +142,7 @@ END //
 CREATE PROCEDURE CB_rptTrial(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN AccountID VARCHAR(50),
     IN iData TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    CALL CB_spCash_Lines(NULL, Date2, AccountID, '', '', iData);
+    CALL CB_spCash_Lines(SessionID, NULL, Date2, AccountID, '', '', iData);
     DROP TEMPORARY TABLE IF EXISTS CB_tmpOut;
     CREATE TEMPORARY TABLE CB_tmpOut AS
     SELECT c.AccountID, MAX(c.AccountName1) AS AccountName1,
@@ -151,7 +160,7 @@ END //
 CREATE PROCEDURE CB_rptAnalysis(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN AccountID VARCHAR(50),
     IN iData TINYINT, IN iReport INT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    CALL CB_spCash_Lines(Date1, Date2, AccountID, '', '', iData);
+    CALL CB_spCash_Lines(SessionID, Date1, Date2, AccountID, '', '', iData);
     DROP TEMPORARY TABLE IF EXISTS CB_tmpOut;
     CREATE TEMPORARY TABLE CB_tmpOut AS
     SELECT IF(iReport = 2, c.ObjectID, c.PRTypeID) AS GroupID, MAX(IF(iReport = 2, c.ObjectName1, c.PRTypeName1)) AS GroupName,

@@ -63,14 +63,17 @@ CREATE TABLE CB_tblRequireDetail (
 
 DELIMITER //
 
--- The list of one menu (DP or DR); the find bar's Where uses R (the request) and A (the creator's rights on the menu).
+-- The list of one menu (DP or DR); the find bar's Where uses R (the request) and A (the creator's rights on the menu). ProcPer: the
+-- percent of the request that the vouchers taking it over (their lines carrying its PRMRowID) have paid or collected.
 CREATE PROCEDURE CB_spRequire_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
     SET @CB_sql = CONCAT('SELECT R.* FROM (SELECT q.MRowID, q.DocumentID, q.DocumentDate, q.RequireDate, ',
         'DATE_FORMAT(q.DocumentDate, ''%Y/%m'') AS PeriodID, q.Memo1, q.Memo2, q.ObjectID, IFNULL(o.ObjectName1, '''') AS ObjectName1, ',
         'q.BranchID, q.TransID, q.OrglID, q.OrglRate, q.PRTypeID, IFNULL(t.PRTypeName1, '''') AS PRTypeName1, q.ProjID, q.Payer, ',
         'q.OrglAmt, q.BaseAmt, q.DocAttach, q.BankRowID, IFNULL(b.BankNo, '''') AS BankNo, IFNULL(b.BankName, '''') AS BankName, ',
-        'q.iApp, q.iClosed, 0 AS iColor, 0 AS Inherited, 0 AS ProcPer, q.CreatorID, q.CreatedDate ',
+        'q.iApp, q.iClosed, 0 AS iColor, 0 AS Inherited, IF(q.BaseAmt = 0, 0, ROUND(100 * IFNULL((SELECT SUM(d.Debit + d.Credit) ',
+        'FROM GA_tblEntryDetail d WHERE d.PRMRowID = q.MRowID AND d.PRDRowID <> '''' AND d.SessionID = ''''), 0) / q.BaseAmt)) AS ProcPer, ',
+        'q.CreatorID, q.CreatedDate ',
         'FROM CB_tblRequire q LEFT JOIN CL_tblObjectList o ON o.ObjectID = q.ObjectID ',
         'LEFT JOIN CL_tblPRTypeList t ON t.PRTypeID = q.PRTypeID LEFT JOIN CL_tblObjectBank b ON b.MRowID = q.BankRowID) R ',
         'JOIN (SELECT x.MRowID, IFNULL(m.iSPC, 0) AS iSPC FROM CB_tblRequire x LEFT JOIN AD_tblMenuAllow m ',
