@@ -299,15 +299,16 @@ Namespace DevExpress.XtraGrid.Views.BandedGrid
         ' The shown columns: band by band (leaf bands in order), each band's columns in order.
         Public Overrides Sub LayoutChanged()
             If Bands IsNot Nothing AndAlso Bands.Count > 0 AndAlso m_updateCount = 0 Then
-                Dim order As New List(Of GridColumn)
-                For Each b As GridBand In AllBands()
+                Dim order As New List(Of GridColumn), all As List(Of GridBand) = AllBands()
+                For Each b As GridBand In all
                     If Not b.ReallyVisible Then Continue For
                     For Each c As BandedGridColumn In b.Columns
                         If m_visibleCols.Contains(c) Then order.Add(c)
                     Next
                 Next
                 For Each c As GridColumn In m_visibleCols
-                    If Not TypeOf c Is BandedGridColumn OrElse CType(c, BandedGridColumn).OwnerBand Is Nothing Then order.Add(c)
+                    ' A column of a band not yet in the view stays until its band comes.
+                    If Not TypeOf c Is BandedGridColumn OrElse Not all.Contains(CType(c, BandedGridColumn).OwnerBand) Then order.Add(c)
                 Next
                 If Not order.SequenceEqual(m_visibleCols) Then
                     m_visibleCols.Clear()
