@@ -127,9 +127,15 @@ Public Class CBTests
         Save(screen)
         Assert.Equal(1, CType(screen, JS_Form).iStatus)
         Assert.Equal({Cost & " 2500"}, Lines("DP"))
-        Dim list = Session.Find(Of GridView)(Session.Open("DP"), "dgvList")
+        Dim reopened = Session.Open("DP")
+        Dim list = Session.Find(Of GridView)(reopened, "dgvList")
         Dim row = Enumerable.Range(0, list.RowCount).Single(Function(i) CStr(list.GetRowCellValue(i, "ObjectID")) = Obj)
         Assert.Equal({"Đề nghị thử", "2500"}, {CStr(list.GetRowCellValue(row, "Memo1")), CDec(list.GetRowCellValue(row, "BaseAmt")).ToString("0")})
+        Dim requests = Session.Find(Of Welvotro.CB.CB_clsRequire)(reopened, "List")
+        requests.ListBind.Position = requests.ListData.Rows.IndexOf(requests.ListData.Select("ObjectID = '" & Obj & "'").Single())
+        Session.Press(reopened, "btnPrint")
+        Assert.Equal({Cost & " 2500"}, Rows("SELECT CONCAT(AccountID, ' ', CAST(BaseAmt AS SIGNED)) FROM `z" & JS_OutputName & "_CB_tmpRequire`"))
+        Assert.Equal("DP", reopened.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single().ParaFR.ReportID)
     End Sub
 
     <Fact>
@@ -174,6 +180,21 @@ Public Class CBTests
     End Sub
 
     <Fact>
+    Public Sub Trial_ADoubleClickOnAnAccountOpensItsBookForThePeriod()
+        Clear()
+        Voucher("T9BO1", "CR", 40, 1000D) : Voucher("T9BR1", "CR", 0, 5000D)
+        Dim screen = Session.Open("CB19")
+        Session.Find(Of AP_PrintListed)(screen, "AP_AcctListed1").Text = Cash
+        Session.Press(screen, "btnGrid")
+        Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
+        GetType(GridView).GetMethod("OnRowCellClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).
+            Invoke(grid, {0, grid.Columns("AccountID"), MouseButtons.Left, 2, Point.Empty})
+        Application.DoEvents()
+        Dim ledger = screen.MdiParent.MdiChildren.OfType(Of Welvotro.CB.CB_rptLedger).Single()
+        Assert.Equal({"1000", "6000"}, Column(Session.Find(Of GridView)(ledger, "dgbGrid"), "BaseAmtBal"))
+    End Sub
+
+    <Fact>
     Public Sub PaymentRequestState_ShowsWhatTheVouchersPaidAndWhatRemains()
         Clear()
         Request("T9BQ1", "DP", 0, 2500D) : Request("T9BQ2", "DP", 0, 900D) : Request("T9BQ3", "DP", 40, 300D)
@@ -190,6 +211,15 @@ Public Class CBTests
         Session.Find(Of AP_Option3)(screen, "optDP").Value = 2
         Session.Press(screen, "btnGrid")
         Assert.Equal({"T9B-Q1", "T9B-Q2"}, Column(grid, "DocumentID"))
+        ' The pivot takes the same rows into its workbook.
+        Dim pivot = IO.Path.Combine(IO.Path.GetTempPath(), "CB_rptDPTrial.xlsx")
+        IO.File.Delete(pivot)
+        Session.Press(screen, "btnPivot")
+        Dim zip As Object = Reflection.Assembly.Load("System.IO.Compression.FileSystem, Version=4.0.0.0, Culture=neutral, PublicKeyToken=b77a5c561934e089").GetType("System.IO.Compression.ZipFile").GetMethod("OpenRead").Invoke(Nothing, {pivot})
+        Using sheet As New IO.StreamReader(CType(zip.GetEntry("xl/worksheets/sheet1.xml").Open(), IO.Stream))
+            Assert.Contains("T9B-Q2", sheet.ReadToEnd())
+        End Using
+        zip.Dispose()
     End Sub
 
     <Fact>
