@@ -68,7 +68,7 @@ Public Class CBTests
         Exec("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, StaffID, IsCustomer, IsEmployee, OrglID) VALUES ('" & Obj & "', 'Đối tượng CB thử', '" & Obj & "', 1, 1, 'VND')")
         Exec("INSERT IGNORE INTO CL_tblPRTypeList (PRTypeID, PRTypeName1, iPRType, CFID) VALUES ('T9BR', 'Thu CB', 1, ''), ('T9BP', 'Chi CB', 2, ''), ('T9BE', 'Đánh giá lại', 3, '60')")
         Exec("INSERT IGNORE INTO CL_tblProjectList (ProjectID, ProjectName1) VALUES ('T9BJ', 'Dự án thử')")
-        Exec("DELETE FROM GA_tblEntryDetail WHERE AccountID IN ('" & Cash & "', '" & Forg & "', '" & Cost & "', '" & Debt & "') OR MRowID LIKE 'T9B%'")
+        Exec("DELETE FROM GA_tblEntryDetail WHERE AccountID IN ('" & Cash & "', '112T9B', '" & Forg & "', '" & Cost & "', '" & Debt & "') OR MRowID LIKE 'T9B%'")
         For Each t In {"GA_tblEntryDetail", "GA_tblEntryDev", "GA_tblEntry", "CB_tblVoucher"}
             Exec("DELETE FROM " & t & " WHERE MRowID IN (SELECT MRowID FROM CB_tblVoucher WHERE CashAcctID IN ('" & Cash & "', '" & Forg & "')) OR MRowID LIKE 'T9B%'")
         Next
@@ -177,6 +177,30 @@ Public Class CBTests
         Session.Press(screen, "btnGrid")
         Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
         Assert.Equal(expected, String.Join(" ", fields.Split(" "c).SelectMany(Function(f) Column(grid, f))))
+    End Sub
+
+    <Fact>
+    Public Sub Report_WithAccountsPickedInItsList_ShowsOnlyThoseAccounts()
+        Clear()
+        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount, OrglID) VALUES ('112T9B', 'Tiền gửi thử', 1, 'VND')")
+        Voucher("T9BR1", "CR", 0, 5000D)
+        Voucher("T9BR2", "BR", 0, 700D)
+        Exec("UPDATE GA_tblEntryDetail SET AccountID = '112T9B' WHERE RowID = 'T9BR2C'")
+        Dim screen = Session.Open("CB19")
+        Dim picker = Session.Find(Of AP_PrintListed)(screen, "AP_AcctListed1")
+        Dim box = Session.Find(Of DevExpress.XtraEditors.ButtonEdit)(picker, "txtID")
+        OnDialog(Of AP_frmPrintListed)(Sub(f)
+                                         Session.Find(Of JS_FindBar)(f, "JS_FindBar1").Find()
+                                         Dim list = Session.Find(Of JS_GridView)(f, "dgvList")
+                                         For i = 0 To list.RowCount - 1
+                                             If {Forg, "112T9B"}.Contains(CStr(list.GetRowCellValue(i, "PrintID"))) Then list.CheckSelection.SelectRow(i, True)
+                                         Next
+                                         Session.Press(f, "btnSave")
+                                     End Sub, Sub() box.PerformClick(box.Properties.Buttons(0)))
+        Assert.Equal("<Listed>", picker.Text)
+        Session.Press(screen, "btnGrid")
+        Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
+        Assert.Equal({"112T9B 700"}, Enumerable.Range(0, grid.RowCount).Select(Function(i) grid.GetRowCellValue(i, "AccountID") & " " & CDec(grid.GetRowCellValue(i, "BaseAmtClose")).ToString("0")).ToArray())
     End Sub
 
     <Fact>
