@@ -87,6 +87,7 @@ Public Module AP_Menu
                     Case "YP" : YP.YP_Menu.YP_MenuMdi(allow)
                     Case "WM" : WM.WM_Menu.WM_MenuMdi(allow)
                     Case "EV" : EV.EV_Menu.EV_MenuMdi(allow)
+                    Case "QC" : QC.QC_Menu.QC_MenuMdi(allow)
                 End Select
 
         End Select

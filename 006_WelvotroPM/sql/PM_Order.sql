@@ -94,10 +94,11 @@ BEGIN
         'IFNULL(c.ObjectName1, '''') AS ObjectName1, 0 AS ProgrPO, ',
         '(SELECT IFNULL(SUM(d.OrglAmt), 0) FROM PM_tblOrderItem d WHERE d.MRowID = o.MRowID) AS OrglAmt, ',
         '(SELECT IFNULL(SUM(d.BaseAmt), 0) FROM PM_tblOrderItem d WHERE d.MRowID = o.MRowID) AS BaseAmt ',
-        'FROM PM_tblOrder o LEFT JOIN CL_tblObjectList c ON c.ObjectID = o.ObjectID WHERE o.TransID = ?) P ',
+        'FROM PM_tblOrder o LEFT JOIN CL_tblObjectList c ON c.ObjectID = o.ObjectID ',
+        'WHERE (o.TransID = ? OR ? NOT IN (SELECT t.TransID FROM AD_tblTransList t WHERE t.ModuleID = ''PM''))) P ',
         IFNULL(`Where`, ''), ' ORDER BY P.OrderDate, P.OrderID');
     PREPARE PM_stmt FROM @PM_sql;
-    EXECUTE PM_stmt USING @PM_TransID;
+    EXECUTE PM_stmt USING @PM_TransID, @PM_TransID;
     DEALLOCATE PREPARE PM_stmt;
 END //
 

@@ -87,10 +87,11 @@ BEGIN
         '(SELECT IFNULL(SUM(d.OrglAmt), 0) FROM SM_tblDeliveryItem d WHERE d.MRowID = e.MRowID) AS OrglAmt, ',
         '(SELECT IFNULL(SUM(d.BaseAmt), 0) FROM SM_tblDeliveryItem d WHERE d.MRowID = e.MRowID) AS BaseAmt ',
         'FROM GA_tblEntry e JOIN SM_tblDelivery s ON s.MRowID = e.MRowID LEFT JOIN GA_tblEntryDev v ON v.MRowID = e.MRowID ',
-        'LEFT JOIN CL_tblObjectList o ON o.ObjectID = e.ObjectID WHERE e.TransID = ?) G ',
+        'LEFT JOIN CL_tblObjectList o ON o.ObjectID = e.ObjectID ',
+        'WHERE (e.TransID = ? OR ? NOT IN (SELECT t.TransID FROM AD_tblTransList t WHERE t.ModuleID = ''SM''))) G ',
         IFNULL(`Where`, ''), ' ORDER BY G.DocumentDate, G.DocumentID');
     PREPARE SM_stmt FROM @SM_sql;
-    EXECUTE SM_stmt USING TransID;
+    EXECUTE SM_stmt USING TransID, TransID;
     DEALLOCATE PREPARE SM_stmt;
 END //
 

@@ -139,10 +139,11 @@ BEGIN
         '0 AS ProgrSO, 0 AS ProgrMP, 0 AS iColor, ',
         '(SELECT IFNULL(SUM(d.OrglAmt), 0) FROM SM_tblOrderItem d WHERE d.MRowID = o.MRowID) AS OrglAmt, ',
         '(SELECT IFNULL(SUM(d.BaseAmt), 0) FROM SM_tblOrderItem d WHERE d.MRowID = o.MRowID) AS BaseAmt ',
-        'FROM SM_tblOrder o LEFT JOIN CL_tblObjectList c ON c.ObjectID = o.ObjectID WHERE o.TransID = ?) S ',
+        'FROM SM_tblOrder o LEFT JOIN CL_tblObjectList c ON c.ObjectID = o.ObjectID ',
+        'WHERE (o.TransID = ? OR ? NOT IN (SELECT t.TransID FROM AD_tblTransList t WHERE t.ModuleID = ''SM''))) S ',
         IFNULL(`Where`, ''), ' ORDER BY S.OrderDate, S.OrderID');
     PREPARE SM_stmt FROM @SM_sql;
-    EXECUTE SM_stmt USING TransID;
+    EXECUTE SM_stmt USING TransID, TransID;
     DEALLOCATE PREPARE SM_stmt;
 END //
 

@@ -109,11 +109,12 @@ BEGIN
     SET @MM_sql = CONCAT('SELECT M.* FROM (SELECT o.*, DATE_FORMAT(o.OrderDate, ''%Y/%m'') AS PeriodID, ',
         'IFNULL(c.ObjectName1, '''') AS ObjectName1, 0 AS ProcPer, 0 AS iColor, 0 AS ProgrMF, 0 AS ProgrMM, ',
         '(SELECT IFNULL(SUM(f.QtyUM1), 0) FROM MM_tblOrderF f WHERE f.MRowID = o.MRowID AND f.IsScrap = 0) AS QtyUM1 ',
-        'FROM MM_tblOrder o LEFT JOIN CL_tblObjectList c ON c.ObjectID = o.ObjectID WHERE o.TransID = ?) M ',
+        'FROM MM_tblOrder o LEFT JOIN CL_tblObjectList c ON c.ObjectID = o.ObjectID ',
+        'WHERE (o.TransID = ? OR ? NOT IN (SELECT t.TransID FROM AD_tblTransList t WHERE t.ModuleID IN (''MM'', ''OM'')))) M ',
         'LEFT JOIN (SELECT a.BranchID AS aBranchID, a.iSPC FROM AD_tblMenuAllow a WHERE a.UserID = ? AND a.MenuID = ?) A ON A.aBranchID = M.BranchID ',
         IFNULL(`Where`, ''), ' ORDER BY M.OrderDate, M.OrderID');
     PREPARE MM_stmt FROM @MM_sql;
-    EXECUTE MM_stmt USING @MM_trans, @MM_user, @MM_trans;
+    EXECUTE MM_stmt USING @MM_trans, @MM_trans, @MM_user, @MM_trans;
     DEALLOCATE PREPARE MM_stmt;
 END //
 

@@ -1,0 +1,159 @@
+Imports DevExpress.XtraGrid.Views.Grid
+
+<Collection("Program")>
+Public Class QCTests
+
+    Private Shared Sub Exec(sql As String)
+        With JS_SVR
+            .SqlCmdType = CommandType.Text
+            .SqlText = sql
+            .SqlParaClear()
+            .ExecNonTrans()
+        End With
+    End Sub
+
+    Private Shared Function Rows(sql As String) As String()
+        With JS_SVR
+            .SqlCmdType = CommandType.Text
+            .SqlText = sql
+            .SqlParaClear()
+            Return .ReturnDataTable().Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", r.ItemArray.Select(Function(v) Convert.ToString(v, Globalization.CultureInfo.InvariantCulture)))).ToArray()
+        End With
+    End Function
+
+    Private Shared Function RowOf(grid As GridView, field As String, key As String) As Integer
+        For i = 0 To grid.RowCount - 1
+            If CStr(grid.GetRowCellValue(i, field)) = key Then Return i
+        Next
+        Return -1
+    End Function
+
+    ''' <summary>Does the work on the modal dialog of type T that open shows, as the user would, before it closes.</summary>
+    Private Shared Sub OnDialog(Of T As Form)(work As Action(Of T), open As Action)
+        Dim failed As Exception = Nothing
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   Dim f = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Modal)
+                                   If f Is Nothing Then Return
+                                   timer.Stop()
+                                   Try
+                                       work(f)
+                                   Catch ex As Exception
+                                       failed = ex
+                                   End Try
+                                   If f.DialogResult = DialogResult.None Then f.DialogResult = DialogResult.Cancel
+                               End Sub
+        timer.Start()
+        open()
+        timer.Dispose()
+        If failed IsNot Nothing Then Throw failed
+    End Sub
+
+    ''' <summary>The catalog rows and a sales order of two items that a slip checks.</summary>
+    Private Shared Sub Parents()
+        Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1, UMID1) VALUES ('Q9I1', 'Áo thử', 'Cái'), ('Q9I2', 'Quần thử', 'Cái')")
+        Exec("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, IsCustomer) VALUES ('Q9O', 'Khách kiểm', 1)")
+        Exec("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, IsEmployee) VALUES ('Q9S', 'Nhân viên kiểm', 1)")
+        Exec("INSERT IGNORE INTO QC_tblQCMode (QCModeID, QCModeName1) VALUES ('Q9M', 'Kiểm thành phẩm')")
+        Exec("INSERT IGNORE INTO QC_tblStandard (StandardID, StandardName1) VALUES ('Q9T', 'Tiêu chuẩn may')")
+        Exec("INSERT IGNORE INTO QC_tblErrorList (ErrorID, ErrorName1) VALUES ('Q9E', 'Đứt chỉ')")
+        Exec("DELETE FROM SM_tblOrderItem WHERE MRowID = 'Q9SO'")
+        Exec("DELETE FROM SM_tblOrder WHERE MRowID = 'Q9SO'")
+        Exec("INSERT INTO SM_tblOrder (MRowID, OrderID, OrderDate, ObjectID, BranchID) VALUES ('Q9SO', 'Q9-DH1', CURDATE(), 'Q9O', '" & JS_BranchID & "')")
+        Exec("INSERT INTO SM_tblOrderItem (RowID, MRowID, ItemID, ColorID, SizeID, QtyUM1, iRow) VALUES ('Q9SO1', 'Q9SO', 'Q9I1', 'D', 'M', 100, 1), ('Q9SO2', 'Q9SO', 'Q9I2', 'X', 'L', 40, 2)")
+    End Sub
+
+    <Fact>
+    Public Sub Check_TakesTheOrdersItemsAndSavesTheDefectsFound()
+        Parents()
+        Dim screen = Session.Open("QC")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "cmbTransRS", "SO")
+        Session.Enter(screen, "cmbObjectID", "Q9O")
+        Session.Enter(screen, "cmbStaffID", "Q9S")
+        Session.Enter(screen, "cmbQCmodeID", "Q9M")
+        Session.Enter(screen, "cmbStandardID", "Q9T")
+        Session.Enter(screen, "txtMemo1", "Kiểm đơn hàng")
+        Dim box = Session.Find(Of DevExpress.XtraEditors.ButtonEdit)(screen, "txtEntryID")
+        OnDialog(Of Welvotro.QC.QC_frmCheckGSO)(Sub(f)
+                                                    Dim list = Session.Find(Of GridView)(f, "dgvList")
+                                                    list.SelectRow(RowOf(list, "OrderID", "Q9-DH1"))
+                                                    Session.Press(f, "btnGrid")
+                                                    Dim items = Session.Find(Of GridView)(f, "dgvItem")
+                                                    Assert.Equal(2, items.RowCount)
+                                                    items.SelectRow(RowOf(items, "ItemID", "Q9I1"))
+                                                    Session.Press(f, "btnPivot")
+                                                End Sub, Sub() box.PerformClick(box.Properties.Buttons(0)))
+        Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
+        Assert.Equal(1, lines.RowCount)
+        Assert.Equal(100D, CDec(lines.GetRowCellValue(0, "QtyUM1RS")))
+        lines.SetRowCellValue(0, "QtyUM1CK", 20D)
+        lines.SetRowCellValue(0, "QtyUM1ER", 5D)
+        Assert.Equal(75D, CDec(lines.GetRowCellValue(0, "QtyUM1PS")))
+        Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabDetail")
+        tabs.GetType().GetMethod("RaiseHeaderButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(tabs, {tabs.CustomHeaderButtons.Cast(Of Object).Single(Function(b) "Detail".Equals(CObj(b).Tag))})
+        Dim defects = Session.Find(Of GridView)(screen, "dgvDetail")
+        Assert.Equal(1, defects.RowCount)
+        defects.SetRowCellValue(0, "ErrorID", "Q9E")
+        Session.Press(screen, "btnSave")
+        Assert.Equal(1, CType(screen, JS_Form).iStatus)
+        Dim number = Session.Find(Of Control)(screen, "txtCheckID").Text
+        Assert.StartsWith("QC", number)
+        Assert.Equal({"Q9I1 D M 100.0000 20.0000 5.0000 75.0000 Q9SO"}, Rows("SELECT i.ItemID, i.ColorID, i.SizeID, i.QtyUM1RS, i.QtyUM1CK, i.QtyUM1ER, i.QtyUM1PS, i.SOMRowID FROM QC_tblCheckItem i JOIN QC_tblCheck c ON c.MRowID = i.MRowID WHERE c.CheckID = '" & number & "'"))
+        Assert.Equal({"Q9E 5.0000"}, Rows("SELECT d.ErrorID, d.iErrorCK FROM QC_tblCheckDetail d JOIN QC_tblCheck c ON c.MRowID = d.MRowID WHERE c.CheckID = '" & number & "'"))
+        Dim list2 = Session.Find(Of GridView)(Session.Open("QC"), "dgvList")
+        Assert.Equal(5D, CDec(list2.GetRowCellValue(RowOf(list2, "CheckID", number), "QtyUM1ER")))
+    End Sub
+
+    <Theory>
+    <InlineData("QCA", "QC_tblErrorLevel", "txtErrorLevelID", "txtErrorLevelName1", "ErrorLevelID", "ErrorLevelName1", "")>
+    <InlineData("QCB", "QC_tblErrorGrp", "txtErrorGrpID", "txtErrorGrpName1", "ErrorGrpID", "ErrorGrpName1", "")>
+    <InlineData("QCC", "QC_tblQCMode", "txtQCModeID", "txtQCModeName1", "QCModeID", "QCModeName1", "chkIsErrRatio=True")>
+    <InlineData("QCE", "QC_tblErrorList", "txtErrorID", "txtErrorName1", "ErrorID", "ErrorName1", "cmbErrorGrpID=Q9G;cmbErrorLevelID=Q9L")>
+    Public Sub Catalog_SavesACodeAndListsItOnReopen(code As String, table As String, idBox As String, nameBox As String, idField As String, nameField As String, more As String)
+        Exec("INSERT IGNORE INTO QC_tblErrorGrp (ErrorGrpID, ErrorGrpName1) VALUES ('Q9G', 'Nhóm may')")
+        Exec("INSERT IGNORE INTO QC_tblErrorLevel (ErrorLevelID, ErrorLevelName1) VALUES ('Q9L', 'Lỗi nặng')")
+        Dim key = "Q9" & code
+        Exec("DELETE FROM " & table & " WHERE " & idField & " = '" & key & "'")
+        Dim screen = Session.Open(code)
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, idBox, key)
+        Session.Enter(screen, nameBox, "Tên " & code)
+        For Each pair In more.Split({";"c}, StringSplitOptions.RemoveEmptyEntries)
+            Dim kv = pair.Split("="c)
+            Session.Enter(screen, kv(0), If(kv(0).StartsWith("chk"), CObj(CBool(kv(1))), kv(1)))
+        Next
+        Session.Press(screen, "btnSave")
+        Assert.Equal(1, CType(screen, JS_Form).iStatus)
+        Dim grid = Session.Find(Of GridView)(Session.Open(code), "dgvView")
+        Assert.Equal("Tên " & code, grid.GetRowCellValue(RowOf(grid, idField, key), nameField))
+    End Sub
+
+    <Fact>
+    Public Sub Standard_SavesItsLinesAndBringsThemBackOnReopen()
+        Exec("DELETE FROM QC_tblStandardDetail WHERE StandardID = 'Q9T2'")
+        Exec("DELETE FROM QC_tblStandard WHERE StandardID = 'Q9T2'")
+        Dim screen = Session.Open("QCS")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "txtStandardID", "Q9T2")
+        Session.Enter(screen, "txtStandardName1", "Tiêu chuẩn vải")
+        Dim lines = Session.Find(Of GridView)(screen, "dgvDetail")
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Session.Find(Of Control)(screen, "dgcDetail").Controls.OfType(Of DataGridView).First(), {EventArgs.Empty})
+        lines.SetRowCellValue(0, "Target", "Độ bền màu")
+        lines.SetRowCellValue(0, "Method", "So màu")
+        lines.SetRowCellValue(0, "Standard", "Cấp 4")
+        lines.SetRowCellValue(0, "Margin", "0.5")
+        lines.SetRowCellValue(0, "Frequency", "Mỗi lô")
+        lines.SetRowCellValue(0, "SamplePer", 10D)
+        Session.Press(screen, "btnSave")
+        Assert.Equal(1, CType(screen, JS_Form).iStatus)
+        screen = Session.Open("QCS")
+        Dim list = Session.Find(Of GridView)(screen, "dgvList")
+        list.FocusedRowHandle = RowOf(list, "StandardID", "Q9T2")
+        Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabList").SelectedTabPageIndex = 1
+        Application.DoEvents()
+        lines = Session.Find(Of GridView)(screen, "dgvDetail")
+        Assert.Equal(1, lines.RowCount)
+        Assert.Equal("Cấp 4", lines.GetRowCellValue(0, "Standard"))
+    End Sub
+End Class
