@@ -101,6 +101,9 @@ Public Class QCTests
         Assert.StartsWith("QC", number)
         Assert.Equal({"Q9I1 D M 100.0000 20.0000 5.0000 75.0000 Q9SO"}, Rows("SELECT i.ItemID, i.ColorID, i.SizeID, i.QtyUM1RS, i.QtyUM1CK, i.QtyUM1ER, i.QtyUM1PS, i.SOMRowID FROM QC_tblCheckItem i JOIN QC_tblCheck c ON c.MRowID = i.MRowID WHERE c.CheckID = '" & number & "'"))
         Assert.Equal({"Q9E 5.0000"}, Rows("SELECT d.ErrorID, d.iErrorCK FROM QC_tblCheckDetail d JOIN QC_tblCheck c ON c.MRowID = d.MRowID WHERE c.CheckID = '" & number & "'"))
+        Session.Press(screen, "btnPrint")
+        Assert.Equal({"Q9I1 Q9E 5.0000"}, Rows("SELECT ItemID, ErrorID, iErrorCK FROM `z" & JS_OutputName & "_QC_tmpCheck`"))
+        Assert.Equal("QC", screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single().ParaFR.ReportID)
         Dim list2 = Session.Find(Of GridView)(Session.Open("QC"), "dgvList")
         Assert.Equal(5D, CDec(list2.GetRowCellValue(RowOf(list2, "CheckID", number), "QtyUM1ER")))
     End Sub
@@ -155,5 +158,94 @@ Public Class QCTests
         lines = Session.Find(Of GridView)(screen, "dgvDetail")
         Assert.Equal(1, lines.RowCount)
         Assert.Equal("Cấp 4", lines.GetRowCellValue(0, "Standard"))
+    End Sub
+
+    Private Shared Function SheetText(file As String) As String
+        Dim zip As Object = Reflection.Assembly.Load("System.IO.Compression.FileSystem, Version=4.0.0.0, Culture=neutral, PublicKeyToken=b77a5c561934e089").GetType("System.IO.Compression.ZipFile").GetMethod("OpenRead").Invoke(Nothing, {file})
+        Using data As New IO.StreamReader(CType(zip.GetEntry("xl/worksheets/sheet1.xml").Open(), IO.Stream))
+            SheetText = data.ReadToEnd()
+        End Using
+        zip.Dispose()
+    End Function
+
+    ''' <summary>A saved slip of this branch, today: item Q9I2, 10 of 50 sampled, 3 failed on defect Q9E.</summary>
+    Private Shared Sub Slip(id As String)
+        Parents()
+        Exec("DELETE d, i, c FROM QC_tblCheck c LEFT JOIN QC_tblCheckItem i ON i.MRowID = c.MRowID LEFT JOIN QC_tblCheckDetail d ON d.MRowID = c.MRowID WHERE c.MRowID = '" & id & "'")
+        Exec("INSERT INTO QC_tblCheck (MRowID, CheckID, CheckDate, TransRS, ObjectID, StaffID, BranchID) VALUES ('" & id & "', '" & id & "', CURDATE(), 'SO', 'Q9O', 'Q9S', '" & JS_BranchID & "')")
+        Exec("INSERT INTO QC_tblCheckItem (MRowID, RowID, ItemID, QtyUM1RS, QtyUM1CK, QtyUM1ER, QtyUM1OK) VALUES ('" & id & "', 'L1', 'Q9I2', 50, 10, 3, 7)")
+        Exec("INSERT INTO QC_tblCheckDetail (MRowID, PRowID, ErrorID, iErrorCK) VALUES ('" & id & "', 'L1', 'Q9E', 3)")
+    End Sub
+
+    <Theory>
+    <InlineData("QC51", "QC_rptError", "ErrorID", "Q9E", "iErrorCK", 3)>
+    <InlineData("QC52", "QC_rptItem", "ItemID", "Q9I2", "ErrRatio", 30)>
+    Public Sub Report_ShowsTheSlipsOnTheGridAndInThePivot(code As String, name As String, keyField As String, key As String, field As String, value As Integer)
+        Slip("Q9-R1")
+        Dim screen = Session.Open(code)
+        Session.Press(screen, "btnGrid")
+        Dim grid = Session.Find(Of GridView)(screen, "dgvView")
+        Assert.Equal(CDec(value), CDec(grid.GetRowCellValue(RowOf(grid, keyField, key), field)))
+        Dim pivot = IO.Path.Combine(IO.Path.GetTempPath(), name & ".xlsx")
+        IO.File.Delete(pivot)
+        Session.Press(screen, "btnPivot")
+        Assert.Contains(key, SheetText(pivot))
+    End Sub
+
+    <Fact>
+    Public Sub Check_RefusesSamplesBeyondTheLotAndFailuresBeyondTheirDefects()
+        Parents()
+        Dim screen = CType(Session.Open("QC"), JS_Form)
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "cmbTransRS", "SO")
+        Session.Enter(screen, "cmbStaffID", "Q9S")
+        Session.Enter(screen, "cmbQCmodeID", "Q9M")
+        Session.Enter(screen, "cmbStandardID", "Q9T")
+        Session.Enter(screen, "txtMemo1", "Kiểm theo số đơn")
+        Session.Enter(screen, "txtEntryID", "Q9-DH1")
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Session.Find(Of Control)(screen, "btnEntryID"), {EventArgs.Empty})
+        Assert.Equal("Q9O", Session.Find(Of Control)(screen, "cmbObjectID").Text)
+        Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
+        Assert.Equal(2, lines.RowCount)
+        lines.SetRowCellValue(0, "QtyUM1CK", 120D)
+        lines.SetRowCellValue(1, "QtyUM1CK", 10D)
+        Session.Press(screen, "btnSave")
+        Assert.Equal(2, CInt(screen.iStatus))
+        Assert.True(CType(lines.GetDataRow(0), DataRow).HasErrors)
+        lines.SetRowCellValue(0, "QtyUM1CK", 20D)
+        lines.SetRowCellValue(0, "QtyUM1ER", 4D)
+        Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabDetail")
+        tabs.GetType().GetMethod("RaiseHeaderButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(tabs, {tabs.CustomHeaderButtons.Cast(Of Object).Single(Function(b) "Detail".Equals(CObj(b).Tag))})
+        Dim defects = Session.Find(Of GridView)(screen, "dgvDetail")
+        defects.SetRowCellValue(0, "ErrorID", "Q9E")
+        defects.SetRowCellValue(0, "iErrorCK", 3D)
+        Using Session.Answer(DialogResult.Yes)
+            Session.Press(screen, "btnSave")
+        End Using
+        Assert.Equal(2, CInt(screen.iStatus))
+        defects.SetRowCellValue(0, "iErrorCK", 4D)
+        Session.Press(screen, "btnSave")
+        Assert.Equal(1, CInt(screen.iStatus))
+        Dim number = Session.Find(Of Control)(screen, "txtCheckID").Text
+        Assert.Equal({"Q9I1 20.0000 4.0000", "Q9I2 10.0000 0.0000"}, Rows("SELECT i.ItemID, i.QtyUM1CK, i.QtyUM1ER FROM QC_tblCheckItem i JOIN QC_tblCheck c ON c.MRowID = i.MRowID WHERE c.CheckID = '" & number & "' ORDER BY i.iRow"))
+    End Sub
+
+    ''' <summary>Deletes the defect code under the grid's cursor; says whether it is still listed.</summary>
+    Private Shared Function ErrorAfterDelete(errorID As String) As Boolean
+        Using Session.Answer(DialogResult.Yes)
+            Dim screen = Session.Open("QCE")
+            Dim grid = Session.Find(Of GridView)(screen, "dgvView")
+            grid.FocusedRowHandle = RowOf(grid, "ErrorID", errorID)
+            Session.Press(screen, "btnDel")
+            Return RowOf(Session.Find(Of GridView)(Session.Open("QCE"), "dgvView"), "ErrorID", errorID) >= 0
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub ErrorList_DeletesACodeButNotOneASlipFound()
+        Slip("Q9-R2")
+        Exec("INSERT IGNORE INTO QC_tblErrorList (ErrorID, ErrorName1) VALUES ('Q9EX', 'Lỗi bỏ')")
+        Assert.False(ErrorAfterDelete("Q9EX"))
+        Assert.True(ErrorAfterDelete("Q9E"))
     End Sub
 End Class

@@ -18,10 +18,14 @@ BEGIN
     DROP TEMPORARY TABLE IF EXISTS QC_tmpOut;
 END //
 
--- The checked lines of the slips dated Date1..Date2; each filter '', '%' or '<Listed>' takes all.
-CREATE PROCEDURE QC_spReport_Lines(IN Date1 DATE, IN Date2 DATE, IN ObjectID VARCHAR(50), IN StaffID VARCHAR(50), IN SOID VARCHAR(50),
-    IN MPID VARCHAR(50), IN ItemID VARCHAR(50))
+-- The checked lines of the slips dated Date1..Date2 of the branches picked under SessionID (ListID ADB; none or only '' takes all);
+-- each filter '' or '%' takes all, '<Listed>' the codes picked under SessionID (ListIDs CLO, CLOS, SO, MP, CLI), else that code.
+CREATE PROCEDURE QC_spReport_Lines(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN ObjectID VARCHAR(50), IN StaffID VARCHAR(50),
+    IN SOID VARCHAR(50), IN MPID VARCHAR(50), IN ItemID VARCHAR(50))
 BEGIN
+    DROP TEMPORARY TABLE IF EXISTS QC_tmpPick;
+    CREATE TEMPORARY TABLE QC_tmpPick AS
+    SELECT p.ListID, p.PrintID FROM CZ_tblPrintListed p WHERE p.SessionID = IFNULL(SessionID, '') AND p.PrintID <> '';
     DROP TEMPORARY TABLE IF EXISTS QC_tmpLine;
     CREATE TEMPORARY TABLE QC_tmpLine AS
     SELECT c.MRowID, c.CheckID, c.CheckDate, DATE_FORMAT(c.CheckDate, '%Y/%m') AS PeriodID, c.TransRS, c.BranchID, c.QCModeID,
@@ -33,19 +37,28 @@ BEGIN
       LEFT JOIN QC_tblQCMode m ON m.QCModeID = c.QCModeID
       LEFT JOIN CL_tblObjectList o ON o.ObjectID = c.ObjectID LEFT JOIN CL_tblObjectList f ON f.ObjectID = c.StaffID
       LEFT JOIN CL_tblItemList t ON t.ItemID = i.ItemID
+      LEFT JOIN SM_tblOrder so ON so.MRowID = i.SOMRowID
      WHERE (Date1 IS NULL OR c.CheckDate >= Date1) AND (Date2 IS NULL OR c.CheckDate <= Date2)
-       AND (IFNULL(ObjectID, '') IN ('', '%', '<Listed>') OR c.ObjectID = ObjectID)
-       AND (IFNULL(StaffID, '') IN ('', '%', '<Listed>') OR c.StaffID = StaffID)
-       AND (IFNULL(SOID, '') IN ('', '%', '<Listed>') OR i.SOMRowID = SOID)
-       AND (IFNULL(MPID, '') IN ('', '%', '<Listed>') OR i.MPMRowID = MPID)
-       AND (IFNULL(ItemID, '') IN ('', '%', '<Listed>') OR i.ItemID = ItemID);
+       AND (NOT EXISTS (SELECT 1 FROM QC_tmpPick k WHERE k.ListID = 'ADB') OR c.BranchID IN (SELECT k.PrintID FROM QC_tmpPick k WHERE k.ListID = 'ADB'))
+       AND (IFNULL(ObjectID, '') IN ('', '%') OR c.ObjectID = ObjectID
+            OR (ObjectID = '<Listed>' AND c.ObjectID IN (SELECT k.PrintID FROM QC_tmpPick k WHERE k.ListID = 'CLO')))
+       AND (IFNULL(StaffID, '') IN ('', '%') OR c.StaffID = StaffID
+            OR (StaffID = '<Listed>' AND c.StaffID IN (SELECT k.PrintID FROM QC_tmpPick k WHERE k.ListID = 'CLOS')))
+       AND (IFNULL(SOID, '') IN ('', '%') OR i.SOMRowID = SOID OR so.OrderID = SOID
+            OR (SOID = '<Listed>' AND (i.SOMRowID IN (SELECT k.PrintID FROM QC_tmpPick k WHERE k.ListID = 'SO')
+                                       OR so.OrderID IN (SELECT k.PrintID FROM QC_tmpPick k WHERE k.ListID = 'SO'))))
+       AND (IFNULL(MPID, '') IN ('', '%') OR i.MPMRowID = MPID
+            OR (MPID = '<Listed>' AND i.MPMRowID IN (SELECT k.PrintID FROM QC_tmpPick k WHERE k.ListID = 'MP')))
+       AND (IFNULL(ItemID, '') IN ('', '%') OR i.ItemID = ItemID
+            OR (ItemID = '<Listed>' AND i.ItemID IN (SELECT k.PrintID FROM QC_tmpPick k WHERE k.ListID = 'CLI')));
+    DROP TEMPORARY TABLE IF EXISTS QC_tmpPick;
 END //
 
 -- Each defect found: the slip, the item line and the defect code with its group and level.
 CREATE PROCEDURE QC_rptError(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN ObjectID VARCHAR(50), IN StaffID VARCHAR(50),
     IN SOID VARCHAR(50), IN MPID VARCHAR(50), IN ItemID VARCHAR(50), IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    CALL QC_spReport_Lines(Date1, Date2, ObjectID, StaffID, SOID, MPID, ItemID);
+    CALL QC_spReport_Lines(SessionID, Date1, Date2, ObjectID, StaffID, SOID, MPID, ItemID);
     DROP TEMPORARY TABLE IF EXISTS QC_tmpOut;
     CREATE TEMPORARY TABLE QC_tmpOut AS
     SELECT l.CheckID, l.CheckDate, l.PeriodID, l.TransRS, l.BranchID, l.QCModeID, l.QCModeName1, l.ObjectID, l.ObjectName1, l.StaffID,
@@ -65,7 +78,7 @@ END //
 CREATE PROCEDURE QC_rptItem(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN ObjectID VARCHAR(50), IN StaffID VARCHAR(50),
     IN SOID VARCHAR(50), IN MPID VARCHAR(50), IN ItemID VARCHAR(50), IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    CALL QC_spReport_Lines(Date1, Date2, ObjectID, StaffID, SOID, MPID, ItemID);
+    CALL QC_spReport_Lines(SessionID, Date1, Date2, ObjectID, StaffID, SOID, MPID, ItemID);
     DROP TEMPORARY TABLE IF EXISTS QC_tmpOut;
     CREATE TEMPORARY TABLE QC_tmpOut AS
     SELECT l.ObjectID, l.ObjectName1, l.ItemID, l.ItemName1, l.ColorID, l.SizeID, l.UMID1, SUM(l.QtyUM1RS) AS QtyUM1RS,
