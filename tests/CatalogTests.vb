@@ -132,7 +132,7 @@ Public Class CatalogTests
     End Sub
 
     ''' <summary>A workbook of one sheet: a header row and a row of values.</summary>
-    Private Shared Function Workbook(sheet As String, header As String(), values As String()) As String
+    Friend Shared Function Workbook(sheet As String, header As String(), values As String()) As String
         Dim file = IO.Path.Combine(IO.Path.GetTempPath(), sheet & ".xlsx")
         Dim row = Function(r As String()) "<row>" & String.Concat(r.Select(Function(v) "<c t=""inlineStr""><is><t>" & Security.SecurityElement.Escape(v) & "</t></is></c>")) & "</row>"
         Dim ns = "http://schemas.openxmlformats.org/", rels = " xmlns=""" & ns & "package/2006/relationships""><Relationship Id=""rId1"" Type=""" & ns & "officeDocument/2006/relationships/"
@@ -152,7 +152,7 @@ Public Class CatalogTests
     End Function
 
     ''' <summary>Picks the workbook in the import dialog that open shows, reads it, ticks its sheet and saves, as the user does.</summary>
-    Private Shared Sub Import(file As String, open As Action)
+    Friend Shared Sub Import(file As String, open As Action)
         OnDialog(Of AP_ImportExcel)(Sub(f)
                                         Session.Find(Of Control)(f, "txtFile").Text = file
                                         Session.Find(Of JS_ActionBar)(f, "JS_ActionBar1").SaveEnable = True

@@ -248,4 +248,16 @@ Public Class QCTests
         Assert.False(ErrorAfterDelete("Q9EX"))
         Assert.True(ErrorAfterDelete("Q9E"))
     End Sub
+
+    <Fact>
+    Public Sub ErrorList_ImportsTheWorkbooksCodes()
+        Exec("DELETE FROM QC_tblErrorList WHERE ErrorID = 'Q9EI'")
+        Dim screen = Session.Open("QCE")
+        Dim tool = Session.Find(Of JS_Button)(Session.Find(Of JS_FindBar)(screen, "JS_FindBar1"), "btnTool")
+        CatalogTests.Import(CatalogTests.Workbook("QC_tmpErrorList", {"ErrorID", "ErrorName1", "ErrorGrpID"}, {"Q9EI", "Lỗi nhập", "Q9G"}),
+                            Sub() tool.MenuStrip.Items("btnExcel").PerformClick())
+        Dim grid = Session.Find(Of GridView)(screen, "dgvView")
+        Assert.Equal("Lỗi nhập", grid.GetRowCellValue(RowOf(grid, "ErrorID", "Q9EI"), "ErrorName1"))
+        Assert.Equal({"Q9G"}, Rows("SELECT ErrorGrpID FROM QC_tblErrorList WHERE ErrorID = 'Q9EI'"))
+    End Sub
 End Class
