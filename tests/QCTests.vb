@@ -173,7 +173,7 @@ Public Class QCTests
         Parents()
         Exec("DELETE d, i, c FROM QC_tblCheck c LEFT JOIN QC_tblCheckItem i ON i.MRowID = c.MRowID LEFT JOIN QC_tblCheckDetail d ON d.MRowID = c.MRowID WHERE c.MRowID = '" & id & "'")
         Exec("INSERT INTO QC_tblCheck (MRowID, CheckID, CheckDate, TransRS, ObjectID, StaffID, BranchID) VALUES ('" & id & "', '" & id & "', CURDATE(), 'SO', 'Q9O', 'Q9S', '" & JS_BranchID & "')")
-        Exec("INSERT INTO QC_tblCheckItem (MRowID, RowID, ItemID, QtyUM1RS, QtyUM1CK, QtyUM1ER, QtyUM1OK) VALUES ('" & id & "', 'L1', 'Q9I2', 50, 10, 3, 7)")
+        Exec("INSERT INTO QC_tblCheckItem (MRowID, RowID, ViewI3ID, ItemID, QtyUM1RS, QtyUM1CK, QtyUM1ER, QtyUM1OK) VALUES ('" & id & "', 'L1', 'Q9I2||', 'Q9I2', 50, 10, 3, 7)")
         Exec("INSERT INTO QC_tblCheckDetail (MRowID, PRowID, ErrorID, iErrorCK) VALUES ('" & id & "', 'L1', 'Q9E', 3)")
     End Sub
 
@@ -259,5 +259,29 @@ Public Class QCTests
         Dim grid = Session.Find(Of GridView)(screen, "dgvView")
         Assert.Equal("Lỗi nhập", grid.GetRowCellValue(RowOf(grid, "ErrorID", "Q9EI"), "ErrorName1"))
         Assert.Equal({"Q9G"}, Rows("SELECT ErrorGrpID FROM QC_tblErrorList WHERE ErrorID = 'Q9EI'"))
+    End Sub
+
+    <Fact>
+    Public Sub Check_CopiesASlipWithItsItemsAndDefectsAndDeletesTheCopy()
+        Slip("Q9-C1")
+        Dim screen = Session.Open("QC")
+        Dim list = Session.Find(Of GridView)(screen, "dgvList")
+        list.FocusedRowHandle = RowOf(list, "CheckID", "Q9-C1")
+        Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabList").SelectedTabPageIndex = 1
+        Application.DoEvents()
+        Session.Find(Of JS_Button)(screen, "btnAdd").MenuStrip.Items("mnuCopy").PerformClick()
+        Session.Enter(screen, "cmbQCmodeID", "Q9M")
+        Session.Enter(screen, "cmbStandardID", "Q9T")
+        Session.Enter(screen, "txtMemo1", "Bản sao")
+        Session.Press(screen, "btnSave")
+        Assert.Equal(1, CType(screen, JS_Form).iStatus)
+        Dim number = Session.Find(Of Control)(screen, "txtCheckID").Text
+        Assert.NotEqual("Q9-C1", number)
+        Assert.Equal({"Q9I2 10.0000 3.0000 Q9E 3.0000"}, Rows("SELECT i.ItemID, i.QtyUM1CK, i.QtyUM1ER, d.ErrorID, d.iErrorCK FROM QC_tblCheck c JOIN QC_tblCheckItem i ON i.MRowID = c.MRowID " &
+                                                            "JOIN QC_tblCheckDetail d ON d.MRowID = c.MRowID AND d.PRowID = i.RowID WHERE c.CheckID = '" & number & "'"))
+        Using Session.Answer(DialogResult.Yes)
+            Session.Press(screen, "btnDel")
+        End Using
+        Assert.Equal({"0 0"}, Rows("SELECT (SELECT COUNT(*) FROM QC_tblCheck c WHERE c.CheckID = '" & number & "'), (SELECT COUNT(*) FROM QC_tblCheckItem i WHERE i.MRowID <> '' AND i.MRowID NOT IN (SELECT c.MRowID FROM QC_tblCheck c))"))
     End Sub
 End Class
