@@ -103,7 +103,9 @@ Public Class QCTests
         Assert.Equal({"Q9E 5.0000"}, Rows("SELECT d.ErrorID, d.iErrorCK FROM QC_tblCheckDetail d JOIN QC_tblCheck c ON c.MRowID = d.MRowID WHERE c.CheckID = '" & number & "'"))
         Session.Press(screen, "btnPrint")
         Assert.Equal({"Q9I1 Q9E 5.0000"}, Rows("SELECT ItemID, ErrorID, iErrorCK FROM `z" & JS_OutputName & "_QC_tmpCheck`"))
-        Assert.Equal("QC", screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single().ParaFR.ReportID)
+        Dim preview = screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single()
+        Assert.Equal("QC", preview.ParaFR.ReportID)
+        Assert.Equal("FRQC01", Session.Find(Of GridView)(preview, "dgvList").GetRowCellValue(0, "MRowID"))
         Dim list2 = Session.Find(Of GridView)(Session.Open("QC"), "dgvList")
         Assert.Equal(5D, CDec(list2.GetRowCellValue(RowOf(list2, "CheckID", number), "QtyUM1ER")))
     End Sub
@@ -180,7 +182,7 @@ Public Class QCTests
     <Theory>
     <InlineData("QC51", "QC_rptError", "ErrorID", "Q9E", "iErrorCK", 3)>
     <InlineData("QC52", "QC_rptItem", "ItemID", "Q9I2", "ErrRatio", 30)>
-    Public Sub Report_ShowsTheSlipsOnTheGridAndInThePivot(code As String, name As String, keyField As String, key As String, field As String, value As Integer)
+    Public Sub Report_ShowsTheSlipsOnTheGridInThePivotAndInPrint(code As String, name As String, keyField As String, key As String, field As String, value As Integer)
         Slip("Q9-R1")
         Dim screen = Session.Open(code)
         Session.Press(screen, "btnGrid")
@@ -190,6 +192,9 @@ Public Class QCTests
         IO.File.Delete(pivot)
         Session.Press(screen, "btnPivot")
         Assert.Contains(key, SheetText(pivot))
+        Session.Press(screen, "btnPrint")
+        Dim preview = screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single()
+        Assert.Equal("FR" & code & "01", Session.Find(Of GridView)(preview, "dgvList").GetRowCellValue(0, "MRowID"))
     End Sub
 
     <Fact>
