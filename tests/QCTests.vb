@@ -115,7 +115,7 @@ Public Class QCTests
     <InlineData("QCB", "QC_tblErrorGrp", "txtErrorGrpID", "txtErrorGrpName1", "ErrorGrpID", "ErrorGrpName1", "")>
     <InlineData("QCC", "QC_tblQCMode", "txtQCModeID", "txtQCModeName1", "QCModeID", "QCModeName1", "chkIsErrRatio=True")>
     <InlineData("QCE", "QC_tblErrorList", "txtErrorID", "txtErrorName1", "ErrorID", "ErrorName1", "cmbErrorGrpID=Q9G;cmbErrorLevelID=Q9L")>
-    Public Sub Catalog_SavesACodeAndListsItOnReopen(code As String, table As String, idBox As String, nameBox As String, idField As String, nameField As String, more As String)
+    Public Sub Catalog_SavesACodeListsItOnReopenAndPrintsTheList(code As String, table As String, idBox As String, nameBox As String, idField As String, nameField As String, more As String)
         Exec("INSERT IGNORE INTO QC_tblErrorGrp (ErrorGrpID, ErrorGrpName1) VALUES ('Q9G', 'Nhóm may')")
         Exec("INSERT IGNORE INTO QC_tblErrorLevel (ErrorLevelID, ErrorLevelName1) VALUES ('Q9L', 'Lỗi nặng')")
         Dim key = "Q9" & code
@@ -130,8 +130,12 @@ Public Class QCTests
         Next
         Session.Press(screen, "btnSave")
         Assert.Equal(1, CType(screen, JS_Form).iStatus)
-        Dim grid = Session.Find(Of GridView)(Session.Open(code), "dgvView")
+        screen = Session.Open(code)
+        Dim grid = Session.Find(Of GridView)(screen, "dgvView")
         Assert.Equal("Tên " & code, grid.GetRowCellValue(RowOf(grid, idField, key), nameField))
+        Session.Press(screen, "btnPrint")
+        Dim preview = screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single()
+        Assert.Equal("FR" & code & "01", Session.Find(Of GridView)(preview, "dgvList").GetRowCellValue(0, "MRowID"))
     End Sub
 
     <Fact>
