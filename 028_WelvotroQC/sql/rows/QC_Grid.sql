@@ -1,9 +1,9 @@
 -- Start-up rows: QC's grid layouts and find bars. The slip (QC, QC_frmCheck): its list QC (QC_spCheck_Find), items QCI
 -- (QC_spCheckItem_Load) and defects QCD (QC_spCheckDetail_Load, combos ColEditor 6); the catalogs QCA, QCB, QCC, QCE, QCS and the
 -- standard's lines QCSD; the reports QC51 (QC_rptError) and QC52 (QC_rptItem); the pickers' item lists <kind>2QC (QC_spCheckItem_G..)
--- and the lists of the kinds no other part lays out (PI, IA, MF, OF). The slip is a transaction of its own (numbering, approval, re-numbering).
-INSERT INTO AD_tblTransList (TransID, TransName1, ModuleID, iRow) SELECT l.MenuID, l.MenuName1, l.ModuleID, l.iRow FROM AD_tblMenuList l WHERE l.MenuID = 'QC';
-INSERT INTO AP_tblEntryMap (TransID, TblName, IDName, DateName) VALUES ('QC', 'QC_tblCheck', 'CheckID', 'CheckDate');
+-- (the pickers' document lists are their parts' own layouts, by menu code). The slip is a transaction of its own (numbering, approval, re-numbering).
+INSERT IGNORE INTO AD_tblTransList (TransID, TransName1, ModuleID, iRow) SELECT l.MenuID, l.MenuName1, l.ModuleID, l.iRow FROM AD_tblMenuList l WHERE l.MenuID = 'QC';
+INSERT IGNORE INTO AP_tblEntryMap (TransID, TblName, IDName, DateName) VALUES ('QC', 'QC_tblCheck', 'CheckID', 'CheckDate');
 INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly, IsCount, IsFilterRow, IsGroupPanel, IsShowFooter) VALUES
 ('QC', N'Phiếu kiểm hàng', 1, 0, 1, 0, 1), ('QCI', N'Phiếu kiểm hàng: mặt hàng', 0, 0, 0, 0, 1), ('QCD', N'Phiếu kiểm hàng: lỗi', 0, 0, 0, 0, 1),
 ('QCA', N'Phân loại lỗi', 1, 0, 1, 0, 0), ('QCB', N'Phân nhóm lỗi', 1, 0, 1, 0, 0), ('QCC', N'Loại phiếu kiểm hàng', 1, 0, 1, 0, 0),
@@ -12,9 +12,7 @@ INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly, IsCount, IsFilterRow, 
 ('SO2QC', N'Đơn hàng: mặt hàng kiểm', 1, 0, 1, 0, 1), ('PO2QC', N'Đơn đặt hàng: mặt hàng kiểm', 1, 0, 1, 0, 1),
 ('MO2QC', N'Lệnh sản xuất: mặt hàng kiểm', 1, 0, 1, 0, 1), ('SI2QC', N'Phiếu bán hàng: mặt hàng kiểm', 1, 0, 1, 0, 1),
 ('PI2QC', N'Phiếu nhập mua: mặt hàng kiểm', 1, 0, 1, 0, 1), ('IA2QC', N'Phiếu điều chỉnh: mặt hàng kiểm', 1, 0, 1, 0, 1),
-('MF2QC', N'Nhập kho hàng SX: mặt hàng kiểm', 1, 0, 1, 0, 1),
-('PI', N'Phiếu nhập mua hàng', 1, 0, 1, 0, 1), ('IA', N'Phiếu điều chỉnh', 1, 0, 1, 0, 1), ('MF', N'Nhập kho hàng SX', 1, 0, 1, 0, 1),
-('OF', N'Nhập kho hàng đặt gia công', 1, 0, 1, 0, 1);
+('MF2QC', N'Nhập kho hàng SX: mặt hàng kiểm', 1, 0, 1, 0, 1);
 INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex, IsSum, IsAllowEdit, IsVisible) VALUES
 ('QC', 'MRowID', 'MRowID', 'MRowID', 80, 4, 0, '', 0, 0, 0, 0), ('QC', 'CheckID', 'CheckID', N'Số phiếu', 100, 4, 0, '', 1, 0, 0, 1),
 ('QC', 'CheckDate', 'CheckDate', N'Ngày', 80, 3, 0, '', 2, 0, 0, 1), ('QC', 'TransRS', 'TransRS', N'Chứng từ gốc', 60, 4, 0, '', 3, 0, 0, 1),
@@ -79,14 +77,6 @@ SELECT g.GridID, c.ColName, c.ColName, c.Caption, c.ColWidth, c.ColType, 0, c.Co
        UNION ALL SELECT 'ColorID', N'Màu', 60, 4, '', 5, 0, 1 UNION ALL SELECT 'SizeID', N'Cỡ', 60, 4, '', 6, 0, 1
        UNION ALL SELECT 'UMID1', N'Đvt', 50, 4, '', 7, 0, 1 UNION ALL SELECT 'QtyUM1', N'Số lượng', 90, 2, 'Q', 8, 1, 1
        UNION ALL SELECT 'ViewI3ID', 'ViewI3ID', 80, 4, '', 9, 0, 0) c;
--- The entry pickers' document lists (the entries' find procedures: G.DocumentID, DocumentDate, ...).
-INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex, IsSum, IsAllowEdit, IsVisible)
-SELECT g.GridID, c.ColName, c.ColName, c.Caption, c.ColWidth, c.ColType, 0, '', c.ColIndex, 0, 0, c.IsVisible
-  FROM (SELECT 'PI' AS GridID UNION ALL SELECT 'IA' UNION ALL SELECT 'MF' UNION ALL SELECT 'OF') g
- CROSS JOIN (SELECT 'MRowID' AS ColName, 'MRowID' AS Caption, 80 AS ColWidth, 4 AS ColType, 0 AS ColIndex, 0 AS IsVisible
-       UNION ALL SELECT 'DocumentID', N'Số chứng từ', 100, 4, 1, 1 UNION ALL SELECT 'DocumentDate', N'Ngày', 80, 3, 2, 1
-       UNION ALL SELECT 'ObjectID', N'Đối tượng', 80, 4, 3, 1 UNION ALL SELECT 'ObjectName1', N'Tên đối tượng', 180, 4, 4, 1
-       UNION ALL SELECT 'Memo1', N'Diễn giải', 200, 4, 5, 1 UNION ALL SELECT 'BranchID', N'Chi nhánh', 60, 4, 6, 1) c;
 INSERT INTO AP_tblFindBar (FindID, DataFind, DataField, DataType, DataCaption1, DataCaption2, DataFunc, iRow) VALUES
 ('QC', 'CheckID', 'CheckID', 4, N'Số phiếu', 'Number', 'Like', 1), ('QC', 'CheckDate', 'CheckDate', 3, N'Ngày', 'Date', '=', 2),
 ('QC', 'ObjectID', 'ObjectID', 4, N'Đối tượng', 'Object', 'Like', 3), ('QC', 'iClosed', 'iClosed', 1, N'Đã đóng', 'Closed', '=', 4),
