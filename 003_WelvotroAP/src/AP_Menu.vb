@@ -88,6 +88,7 @@ Public Module AP_Menu
                     Case "WM" : WM.WM_Menu.WM_MenuMdi(allow)
                     Case "EV" : EV.EV_Menu.EV_MenuMdi(allow)
                     Case "SC" : SC.SC_Menu.SC_MenuMdi(allow)
+                    Case "QC" : QC.QC_Menu.QC_MenuMdi(allow)
                 End Select
 
         End Select
