@@ -287,7 +287,7 @@ END //
 
 CREATE PROCEDURE YS_spBarcode_Find(IN `Where` TEXT)
 BEGIN
-    SET @YS_sql = CONCAT('SELECT * FROM (SELECT b.Barcode, b.ItemID, IFNULL(i.ItemName1, '''') AS ItemName1, IFNULL(i.UMname, '''') AS UMname, b.ColorID, IFNULL(c.ColorName1, '''') AS ColorName1, b.SizeID, IFNULL(s.SizeName1, '''') AS SizeName1, b.IsLocked, b.CreatorID, b.CreatedDate FROM YS_tblBarcode b LEFT JOIN YS_tblItem i ON i.ItemID = b.ItemID LEFT JOIN YS_tblColor c ON c.ColorID = b.ColorID LEFT JOIN YS_tblSize s ON s.SizeID = b.SizeID) AS t ', IFNULL(`Where`, ''), ' ORDER BY 1');
+    SET @YS_sql = CONCAT('SELECT * FROM (SELECT b.Barcode, b.ItemID, IFNULL(i.ItemName1, '''') AS ItemName1, IFNULL(i.UMname, '''') AS UMname, b.ColorID, IFNULL(c.ColorName1, '''') AS ColorName1, b.SizeID, IFNULL(s.SizeName1, '''') AS SizeName1, b.IsLocked, b.CreatorID, b.CreatedDate FROM YS_tblBarcode b LEFT JOIN YS_tblItem i ON i.ItemID = b.ItemID LEFT JOIN YS_tblColor c ON c.ColorID = b.ColorID LEFT JOIN YS_tblSize s ON s.SizeID = b.SizeID) AS B ', IFNULL(`Where`, ''), ' ORDER BY 1');
     PREPARE YS_stmt FROM @YS_sql; EXECUTE YS_stmt; DEALLOCATE PREPARE YS_stmt;
 END //
 

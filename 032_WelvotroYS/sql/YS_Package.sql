@@ -257,12 +257,14 @@ BEGIN
     END IF;
 END //
 
--- A carton scan: a known carton is saved (RowID, PackID); an unknown one gives RowID '' and PackID ''.
+-- A carton scan: a known carton of the PO (if one is given) is saved (RowID, PackID) when it is where the scan finds it: in no
+-- store to be put in (iTrans 2), in StoreID1 to be taken out or moved (1, 0). Else RowID '' and PackID ''.
 CREATE PROCEDURE YS_spScanP_Save(IN PackingID VARCHAR(20), IN PackID VARCHAR(20), IN StoreID1 VARCHAR(20), IN StoreID2 VARCHAR(20),
     IN EntryID VARCHAR(50), IN PONo VARCHAR(50), IN Remark VARCHAR(200), IN iTrans TINYINT, IN MenuID VARCHAR(10), IN CreatorID VARCHAR(20))
 BEGIN
     DECLARE vID VARCHAR(20) DEFAULT '';
-    IF EXISTS (SELECT 1 FROM YS_tblPackage p WHERE p.PackID = PackID AND (IFNULL(PONo, '') = '' OR p.PONo = PONo)) THEN
+    IF EXISTS (SELECT 1 FROM YS_tblPackage p WHERE p.PackID = PackID AND (IFNULL(PONo, '') = '' OR p.PONo = PONo))
+       AND YS_fnPackStore(PackID) = IF(IFNULL(iTrans, 0) = 2, '', IFNULL(StoreID1, '')) THEN
         SET vID = YS_fnNewID();
         INSERT INTO YS_tblScan (RowID, iTrans, StoreID1, StoreID2, Barcode, PackID, PackingID, EntryID, PONo, Remark, MenuID, CreatorID)
         VALUES (vID, IFNULL(iTrans, 0), IFNULL(StoreID1, ''), IFNULL(StoreID2, ''), PackID, PackID, IFNULL(PackingID, ''), IFNULL(EntryID, ''),

@@ -1,0 +1,279 @@
+Imports DevExpress.XtraGrid.Views.Grid
+Imports Welvotro.YS
+
+' YS, the shoe warehouse by barcode: its catalogs, the cartons (YSP) and packing lists (YSK), the scans of boxes and cartons
+' in, out and between stores, and the reports on them. The products, stores and objects are put in as rows.
+<Collection("Program")>
+Public Class YSTests
+    Private Shared Sub Exec(sql As String)
+        With JS_SVR
+            .SqlCmdType = CommandType.Text
+            .SqlText = sql
+            .SqlParaClear()
+            .ExecNonTrans()
+        End With
+    End Sub
+
+    Private Shared Function Value(sql As String) As Object
+        With JS_SVR
+            .SqlCmdType = CommandType.Text
+            .SqlText = sql
+            .SqlParaClear()
+            Dim t = .ReturnDataTable()
+            Return If(t.Rows.Count = 0, Nothing, t.Rows(0)(0))
+        End With
+    End Function
+
+    ''' <summary>A shoe YT1 (item barcode 701) in red and size 40 (barcodes R, 40: product barcode 701R40), stores YK1, YK2, customer YC1.</summary>
+    Private Shared Sub Products()
+        Exec("INSERT IGNORE INTO YS_tblItem (ItemID, ItemName1, UMname, Barcode) VALUES ('YT1', 'Giày thử', 'Đôi', '701')")
+        Exec("INSERT IGNORE INTO YS_tblColor (ColorID, ColorName1, Barcode) VALUES ('YRED', 'Đỏ', 'R')")
+        Exec("INSERT IGNORE INTO YS_tblSize (SizeID, SizeName1, Barcode) VALUES ('Y40', 'Cỡ 40', '40')")
+        Exec("INSERT IGNORE INTO YS_tblBarcode (Barcode, ItemID, ColorID, SizeID) VALUES ('701R40', 'YT1', 'YRED', 'Y40')")
+        Exec("INSERT IGNORE INTO YS_tblStore (StoreID, StoreName1) VALUES ('YK1', 'Kho thử 1'), ('YK2', 'Kho thử 2')")
+        Exec("INSERT IGNORE INTO YS_tblObject (ObjectID, ObjectName1) VALUES ('YC1', 'Khách thử')")
+    End Sub
+
+    ''' <summary>A carton of PO po with pairs of 701R40, made as rows.</summary>
+    Private Shared Sub Carton(id As String, po As String, pairs As Integer)
+        Exec("DELETE FROM YS_tblScan WHERE PackID = '" & id & "'")
+        Exec("DELETE FROM YS_tblPackageItem WHERE PackID = '" & id & "'")
+        Exec("DELETE FROM YS_tblPackage WHERE PackID = '" & id & "'")
+        Exec("INSERT INTO YS_tblPackage (PackID, ObjectID, SONo, PONo, PackNo, KgBag) VALUES ('" & id & "', 'YC1', 'YSO1', '" & po & "', 1, 0.5)")
+        Exec("INSERT INTO YS_tblPackageItem (RowID, PackID, ItemID, ColorID, SizeID, QtyPair, KgNet, KgGross) VALUES ('" & id & "1', '" & id & "', 'YT1', 'YRED', 'Y40', " & pairs & ", 0.5, 0.6)")
+    End Sub
+
+    Private Shared Sub KeyEnter(screen As Control, box As String, text As String)
+        Dim ctl = Session.Find(Of Control)(screen, box)
+        ctl.Text = text
+        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(ctl, {New KeyEventArgs(Keys.Enter)})
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Does the work on the dialog of type T that open shows, as the user would, before it closes.</summary>
+    Private Shared Sub OnDialog(Of T As Form)(work As Action(Of T), open As Action)
+        Dim failed As Exception = Nothing
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   Dim f = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Modal)
+                                   If f Is Nothing Then Return
+                                   timer.Stop()
+                                   Try
+                                       work(f)
+                                   Catch ex As Exception
+                                       failed = ex
+                                       f.Dispose()
+                                   End Try
+                               End Sub
+        timer.Start()
+        open()
+        timer.Dispose()
+        If failed IsNot Nothing Then Throw failed
+    End Sub
+
+    ' Each catalog adds a row from its boxes, and the row comes back in its list on reopening.
+    <Theory>
+    <InlineData("YSC", "YS_tblColor", "txtColorID", "txtColorName1", "")>
+    <InlineData("YSZ", "YS_tblSize", "txtSizeID", "txtSizeName1", "")>
+    <InlineData("YSI", "YS_tblItem", "txtItemID", "txtItemName1", "txtUMname")>
+    <InlineData("YSS", "YS_tblStore", "txtStoreID", "txtStoreName1", "")>
+    <InlineData("YSO", "YS_tblObject", "txtObjectID", "txtObjectName1", "txtAddress1")>
+    Public Sub Catalog_SavesAndReopens(code As String, table As String, keyBox As String, nameBox As String, more As String)
+        Dim key = "YN" & code
+        Exec("DELETE FROM " & table & " WHERE " & keyBox.Substring(3) & " = '" & key & "'")
+        Dim screen = Session.Open(code)
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, keyBox, key)
+        Session.Enter(screen, nameBox, "Tên " & code)
+        If more <> "" Then Session.Enter(screen, more, "Đôi")
+        Session.Press(screen, "btnSave")
+        Assert.Equal(1, CInt(CType(screen, JS_Form).iStatus))
+        Dim grid = Session.Find(Of GridView)(Session.Open(code), "dgvList")
+        Dim found = Enumerable.Range(0, grid.RowCount).Where(Function(i) CStr(grid.GetRowCellValue(i, keyBox.Substring(3))) = key).ToList()
+        Assert.Equal("Tên " & code, grid.GetRowCellValue(found.Single(), nameBox.Substring(3)))
+    End Sub
+
+    ' YSB: a product barcode saved with its box left empty takes the item's, colour's and size's barcodes joined.
+    <Fact>
+    Public Sub Barcode_IsMadeFromItemColourAndSize()
+        Products()
+        Exec("DELETE FROM YS_tblBarcode WHERE Barcode = '701R40'")
+        Dim screen = Session.Open("YSB")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "slkItemID", "YT1")
+        Session.Enter(screen, "slkColorID", "YRED")
+        Session.Enter(screen, "slkSizeID", "Y40")
+        Session.Press(screen, "btnSave")
+        Assert.Equal("YT1", Value("SELECT ItemID FROM YS_tblBarcode WHERE Barcode = '701R40'"))
+    End Sub
+
+    ' YSP: a carton entered with a line of 10 pairs is saved under a new carton code with its weights; it reopens with its line.
+    <Fact>
+    Public Sub Package_SavesTheCartonAndItsLines()
+        Products()
+        Exec("DELETE i, p FROM YS_tblPackage p LEFT JOIN YS_tblPackageItem i ON i.PackID = p.PackID WHERE p.SONo = 'YSP1'")
+        Dim screen = Session.Open("YSP")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "slkObjectID", "YC1")
+        Session.Enter(screen, "txtSOno", "YSP1")
+        Session.Enter(screen, "txtPOno", "YPO1")
+        Session.Enter(screen, "nudKgBag", 0.5D)
+        Dim items = Session.Find(Of GridView)(screen, "dgbItem")
+        items.GetType().GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public,
+                                  Nothing, {GetType(EventArgs)}, Nothing)?.Invoke(items, {EventArgs.Empty})
+        Assert.True(items.RowCount > 0)
+        items.SetRowCellValue(0, "ItemID", "YT1")
+        items.SetRowCellValue(0, "ColorID", "YRED")
+        items.SetRowCellValue(0, "SizeID", "Y40")
+        items.SetRowCellValue(0, "QtyPair", 10D)
+        items.SetRowCellValue(0, "KgNet", 0.5D)
+        items.SetRowCellValue(0, "KgGross", 0.6D)
+        Session.Press(screen, "btnSave")
+        Assert.Equal(1, CInt(CType(screen, JS_Form).iStatus))
+        Dim id = CStr(Value("SELECT PackID FROM YS_tblPackage WHERE SONo = 'YSP1'"))
+        Assert.Equal(id, Session.Find(Of Control)(screen, "txtPackID").Text)
+        Dim list = Session.Find(Of GridView)(Session.Open("YSP"), "dgvList")
+        Dim row = Enumerable.Range(0, list.RowCount).Single(Function(i) CStr(list.GetRowCellValue(i, "PackID")) = id)
+        Assert.Equal({10D, 5D, 6.5D}, {"QtyPair", "KgNet", "KgGross"}.Select(Function(f) CDec(list.GetRowCellValue(row, f))))
+    End Sub
+
+    ' YSK: the cartons picked for the customer (Đóng gói) become the packing list's lines; saved, it keeps them, and a carton
+    ' on a packing list is offered no more.
+    <Fact>
+    Public Sub Packing_TakesThePickedCartons()
+        Products()
+        Carton("YPK1", "YPO2", 6)
+        Exec("DELETE FROM YS_tblPackingItem WHERE PackID = 'YPK1'")
+        Exec("DELETE FROM YS_tblPacking WHERE InvoiceNo = 'YINV1'")
+        Dim screen = Session.Open("YSK")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "slkObjectID", "YC1")
+        Session.Enter(screen, "cmbBranchID", JS_BranchID)
+        Session.Enter(screen, "txtInvoiceNo", "YINV1")
+        Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabDetail")
+        tabs.GetType().GetMethod("RaiseHeaderButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(tabs, {tabs.CustomHeaderButtons(0)})
+        OnDialog(Of YS_frmPackingItem)(Sub(f)
+                                           Dim list = Session.Find(Of JS_GridView)(f, "dgvList")
+                                           list.CheckSelection.SelectRow(Enumerable.Range(0, list.RowCount).Single(Function(i) CStr(list.GetRowCellValue(i, "PackID")) = "YPK1"), True)
+                                           Session.Press(f, "btnPrint")
+                                       End Sub, Sub() Session.Press(screen, "btnPack"))
+        Assert.Equal(6D, CDec(Session.Find(Of GridView)(screen, "dgbItem").GetRowCellValue(0, "QtyPair")))
+        Session.Press(screen, "btnSave")
+        Assert.Equal(1, CInt(CType(screen, JS_Form).iStatus))
+        Assert.Equal("YINV1", Value("SELECT g.InvoiceNo FROM YS_tblPacking g JOIN YS_tblPackingItem k ON k.MRowID = g.MRowID WHERE k.PackID = 'YPK1'"))
+        OnDialog(Of YS_frmPackingItem)(Sub(f)
+                                           Dim list = Session.Find(Of JS_GridView)(f, "dgvList")
+                                           Assert.DoesNotContain("YPK1", Enumerable.Range(0, list.RowCount).Select(Function(i) CStr(list.GetRowCellValue(i, "PackID"))))
+                                           f.Close()
+                                       End Sub, Sub() CType(New YS_frmPackingItem With {.ObjectID = "YC1", .MenuAllow = New JS_MenuAllow With {.MenuID = "YSK"}}, Form).ShowDialog())
+    End Sub
+
+    ' YSV: a product barcode is taken in at once; an item's own barcode waits for the colour and size code; an unknown code is
+    ' refused. Each box taken in is a row of the list.
+    <Fact>
+    Public Sub BoxIn_TakesProductAndTwoPartCodes()
+        Products()
+        Exec("DELETE FROM YS_tblScan WHERE ItemID = 'YT1' AND PackID = ''")
+        Dim screen = Session.Open("YSV")
+        Session.Enter(screen, "slkStoreID", "YK1")
+        KeyEnter(screen, "txtScan", "701R40")
+        KeyEnter(screen, "txtScan", "701")
+        Assert.Equal("701", Session.Find(Of Control)(screen, "txtBarcode").Text)
+        KeyEnter(screen, "txtScan", "R40")
+        KeyEnter(screen, "txtScan", "999")
+        Assert.Equal(2, Session.Find(Of GridView)(screen, "dgvList").RowCount)
+        Assert.Equal(2L, CLng(Value("SELECT COUNT(*) FROM YS_tblScan WHERE Barcode = '701R40' AND StoreID2 = 'YK1' AND iTrans = 2")))
+    End Sub
+
+    ' YSM: a box can't be moved into the store it leaves.
+    <Fact>
+    Public Sub BoxMove_RefusesTheSameStore()
+        Products()
+        Exec("DELETE FROM YS_tblScan WHERE ItemID = 'YT1' AND iTrans = 0")
+        Dim screen = Session.Open("YSM")
+        Session.Enter(screen, "slkStoreID1", "YK1")
+        Session.Enter(screen, "slkStoreID2", "YK1")
+        KeyEnter(screen, "txtScan", "701R40")
+        Session.Enter(screen, "slkStoreID2", "YK2")
+        KeyEnter(screen, "txtScan", "701R40")
+        Assert.Equal(1L, CLng(Value("SELECT COUNT(*) FROM YS_tblScan WHERE ItemID = 'YT1' AND iTrans = 0")))
+    End Sub
+
+    ' YST, then YSG: a carton of the PO is taken into a store, not twice, and another PO's carton is refused; taken out of
+    ' that store, the stock report (YS6) no longer lists it.
+    <Fact>
+    Public Sub CartonInAndOut_MoveTheStock()
+        Products()
+        Carton("YPC1", "YPO3", 4)
+        Carton("YPC2", "YPO9", 4)
+        Dim screen = Session.Open("YST")
+        Session.Enter(screen, "slkStoreID2", "YK2")
+        Session.Enter(screen, "txtPONo", "YPO3")
+        For Each code In {"YPC1", "YPC1", "YPC2"}
+            KeyEnter(screen, "txtPackID", code)
+        Next
+        Assert.Equal({"YPC1"}, Listed(screen))
+        Assert.Equal({"YPC1"}, Stock())
+        screen = Session.Open("YSG")
+        Session.Enter(screen, "slkStoreID1", "YK2")
+        Session.Enter(screen, "txtPONo", "YPO3")
+        KeyEnter(screen, "txtPackID", "YPC1")
+        Assert.Equal({"YPC1"}, Listed(screen))
+        Assert.Empty(Stock())
+    End Sub
+
+    ''' <summary>The cartons of this test (YPC*) on a scan screen's list.</summary>
+    Private Shared Function Listed(screen As Form) As String()
+        Dim grid = Session.Find(Of GridView)(screen, "dgvList")
+        Return Enumerable.Range(0, grid.RowCount).Select(Function(i) CStr(grid.GetRowCellValue(i, "PackID"))).Where(Function(p) p.StartsWith("YPC")).ToArray()
+    End Function
+
+    ''' <summary>The cartons of PO YPO3 in store YK2 on YS6's grid (the cartons in store at today's end).</summary>
+    Private Shared Function Stock() As String()
+        Dim screen = Session.Open("YS6")
+        Session.Enter(screen, "txtPONo", "YPO3")
+        Session.Press(screen, "btnGrid")
+        Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
+        Return Enumerable.Range(0, grid.RowCount).Where(Function(i) CStr(grid.GetRowCellValue(i, "StoreID")) = "YK2").Select(Function(i) CStr(grid.GetRowCellValue(i, "PackID"))).ToArray()
+    End Function
+
+    ' YST's boxes (YSTB): a carton is taken in box by box; it is saved only when every pair of it has been scanned, and one box
+    ' too many is refused.
+    <Fact>
+    Public Sub CartonByBoxes_SavesOnlyWhenFull()
+        Products()
+        Carton("YPB1", "YPO4", 2)
+        Dim screen = Session.Open("YST")
+        Session.Enter(screen, "slkStoreID2", "YK1")
+        Session.Enter(screen, "txtPONo", "YPO4")
+        OnDialog(Of YS_frmScanP2B)(Sub(f)
+                                       KeyEnter(f, "txtPackID", "YPB1")
+                                       KeyEnter(f, "txtBarcode", "701R40")
+                                       Session.Press(f, "btnSave")
+                                       Assert.Equal(0L, CLng(Value("SELECT COUNT(*) FROM YS_tblScan WHERE PackID = 'YPB1'")))
+                                       KeyEnter(f, "txtBarcode", "701R40")
+                                       KeyEnter(f, "txtBarcode", "701R40")
+                                       Assert.EndsWith("đã quét đủ 2 hộp.", JS_ErrorPro.GetError(Session.Find(Of Control)(f, "txtBarcode")))
+                                       Assert.Equal(2D, CDec(Session.Find(Of GridView)(f, "dgvBox").GetRowCellValue(0, "QtyBox")))
+                                       Session.Press(f, "btnSave")
+                                       f.Close()
+                                   End Sub, Sub() Session.Press(screen, "btnBox"))
+        Assert.Equal("YK1", Value("SELECT StoreID2 FROM YS_tblScan WHERE PackID = 'YPB1' AND iTrans = 2"))
+    End Sub
+
+    ' YSZ2: the pairs taken in by box and by carton and taken out, by product, over the period.
+    <Fact>
+    Public Sub ProductSummary_CountsBoxesAndCartons()
+        Products()
+        Carton("YPZ1", "YPO5", 3)
+        Exec("DELETE FROM YS_tblScan WHERE ItemID = 'YT1' OR PackID LIKE 'YP%'")
+        Exec("INSERT INTO YS_tblScan (RowID, iTrans, StoreID2, Barcode, ItemID, ColorID, SizeID, QtyBox) VALUES ('YZS1', 2, 'YK1', '701R40', 'YT1', 'YRED', 'Y40', 1)")
+        Exec("INSERT INTO YS_tblScan (RowID, iTrans, StoreID2, Barcode, PackID) VALUES ('YZS2', 2, 'YK1', 'YPZ1', 'YPZ1')")
+        Exec("INSERT INTO YS_tblScan (RowID, iTrans, StoreID1, Barcode, ItemID, ColorID, SizeID, QtyBox) VALUES ('YZS3', 1, 'YK1', '701R40', 'YT1', 'YRED', 'Y40', 1)")
+        Dim screen = Session.Open("YSZ2")
+        Session.Press(screen, "btnGrid")
+        Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
+        Dim row = Enumerable.Range(0, grid.RowCount).Single(Function(i) CStr(grid.GetRowCellValue(i, "ItemID")) = "YT1")
+        Assert.Equal({4D, 1D, 3D}, {"QtyIn", "QtyOut", "QtyClose"}.Select(Function(f) CDec(grid.GetRowCellValue(row, f))))
+    End Sub
+End Class
