@@ -39,7 +39,7 @@ Public Class YSTests
         Exec("DELETE FROM YS_tblScan WHERE PackID = '" & id & "'")
         Exec("DELETE FROM YS_tblPackageItem WHERE PackID = '" & id & "'")
         Exec("DELETE FROM YS_tblPackage WHERE PackID = '" & id & "'")
-        Exec("INSERT INTO YS_tblPackage (PackID, ObjectID, SONo, PONo, PackNo, KgBag) VALUES ('" & id & "', 'YC1', 'YSO1', '" & po & "', 1, 0.5)")
+        Exec("INSERT INTO YS_tblPackage (PackID, ObjectID, SONo, PONo, PackNo, KgBag, CreatorID) VALUES ('" & id & "', 'YC1', 'YSO1', '" & po & "', 1, 0.5, 'ADMIN')")
         Exec("INSERT INTO YS_tblPackageItem (RowID, PackID, ItemID, ColorID, SizeID, QtyPair, KgNet, KgGross) VALUES ('" & id & "1', '" & id & "', 'YT1', 'YRED', 'Y40', " & pairs & ", 0.5, 0.6)")
     End Sub
 
@@ -276,4 +276,52 @@ Public Class YSTests
         Dim row = Enumerable.Range(0, grid.RowCount).Single(Function(i) CStr(grid.GetRowCellValue(i, "ItemID")) = "YT1")
         Assert.Equal({4D, 1D, 3D}, {"QtyIn", "QtyOut", "QtyClose"}.Select(Function(f) CDec(grid.GetRowCellValue(row, f))))
     End Sub
+
+    ' YSP's print: the carton picked on the list is printed on its label (YSP1) through YS_prtPackage.
+    <Fact>
+    Public Sub PackageLabel_PrintsThePickedCarton()
+        Products()
+        Carton("YPL1", "YPO6", 5)
+        Dim screen = Session.Open("YSP")
+        Dim list = Session.Find(Of JS_GridView)(screen, "dgvList")
+        list.CheckSelection.SelectRow(Enumerable.Range(0, list.RowCount).Single(Function(i) CStr(list.GetRowCellValue(i, "PackID")) = "YPL1"), True)
+        OnDialog(Of YS_prtPackage)(Sub(f)
+                                       Session.Enter(f, "cmbReportID", "FRYSP01")
+                                       Session.Press(f, "btnPrint")
+                                       If f.Visible Then f.Dispose()
+                                   End Sub, Sub() Session.Press(screen, "btnPrint"))
+        Dim preview = PreviewText(Application.OpenForms.OfType(Of Welvotro.FR.FR_frmMaster).Last())
+        Assert.Contains("YPL1", preview)
+        Assert.Contains("YPO6", preview)
+    End Sub
+
+    ' YS8 prints the cartons of the PO that no scan has put in a store.
+    <Fact>
+    Public Sub UnstoredCartons_Print()
+        Products()
+        Carton("YPU1", "YPO8", 1)
+        Dim screen = Session.Open("YS8")
+        Session.Enter(screen, "txtPONo", "YPO8")
+        Session.Press(screen, "btnPrint")
+        Assert.Contains("YPU1", PreviewText(Application.OpenForms.OfType(Of Welvotro.FR.FR_frmMaster).Last()))
+    End Sub
+
+    ''' <summary>Every text and cell that the report's preview shows.</summary>
+    Private Shared Function PreviewText(screen As Form) As String
+        Dim texts As New List(Of String)
+        Dim walk As Action(Of Control) = Sub(c)
+                                             If TypeOf c Is DataGridView Then
+                                                 For Each row As DataGridViewRow In CType(c, DataGridView).Rows
+                                                     texts.AddRange(row.Cells.Cast(Of DataGridViewCell).Select(Function(cell) CStr(If(cell.FormattedValue, ""))))
+                                                 Next
+                                             ElseIf TypeOf c Is Label Then
+                                                 texts.Add(c.Text)
+                                             End If
+                                             For Each child As Control In c.Controls
+                                                 walk(child)
+                                             Next
+                                         End Sub
+        walk(Session.Find(Of Control)(screen, "prcFastReport"))
+        Return String.Join(vbLf, texts)
+    End Function
 End Class
