@@ -324,4 +324,78 @@ Public Class YSTests
         walk(Session.Find(Of Control)(screen, "prcFastReport"))
         Return String.Join(vbLf, texts)
     End Function
+
+    ' YSP's Excel import (YSPL.xlsx, sheet YS_tmpPackage): the lines of one carton (customer, SO, PO, carton number) make one new
+    ' carton with all of them, listed after the import.
+    <Fact>
+    Public Sub Package_ImportGathersACartonsLines()
+        Products()
+        Exec("DELETE i, p FROM YS_tblPackage p LEFT JOIN YS_tblPackageItem i ON i.PackID = p.PackID WHERE p.SONo = 'YSI1'")
+        Dim screen = Session.Open("YSP")
+        Dim tool = Session.Find(Of JS_Button)(Session.Find(Of JS_FindBar)(screen, "JS_FindBar1"), "btnTool")
+        Dim file = Workbook("YS_tmpPackage", {"ObjectID", "SONo", "PONo", "PackNo", "ItemID", "ColorID", "SizeID", "QtyPair", "KgNet", "KgGross", "KgBag", "DimL", "DimW", "DimH"},
+                            {({"YC1", "YSI1", "YPI1", "1", "YT1", "YRED", "Y40", "2", "0.5", "0.6", "0.4", "60", "40", "30"}),
+                             ({"YC1", "YSI1", "YPI1", "1", "YT1", "YRED", "Y41", "3", "0.5", "0.6", "0.4", "60", "40", "30"})})
+        OnDialog(Of AP_ImportExcel)(Sub(f)
+                                        Session.Find(Of Control)(f, "txtFile").Text = file
+                                        Session.Find(Of JS_ActionBar)(f, "JS_ActionBar1").SaveEnable = True
+                                        Session.Press(f, "btnSave")
+                                        Session.Find(Of GridView)(f, "dgvSheet").SelectRow(0)
+                                        Session.Press(f, "btnSave")
+                                        If f.DialogResult = DialogResult.None Then f.DialogResult = DialogResult.Cancel
+                                    End Sub, Sub() tool.MenuStrip.Items("btnExcel").PerformClick())
+        Dim grid = Session.Find(Of GridView)(screen, "dgvList")
+        Assert.Equal(1, grid.RowCount)
+        Assert.Equal(5D, CDec(grid.GetRowCellValue(0, "QtyPair")))
+        Assert.Equal(2L, CLng(Value("SELECT COUNT(*) FROM YS_tblPackageItem WHERE PackID = '" & CStr(grid.GetRowCellValue(0, "PackID")) & "'")))
+    End Sub
+
+    ''' <summary>A workbook of one sheet: a header row and rows of values.</summary>
+    Private Shared Function Workbook(sheet As String, header As String(), values As String()()) As String
+        Dim file = IO.Path.Combine(IO.Path.GetTempPath(), sheet & ".xlsx")
+        Dim row = Function(r As String()) "<row>" & String.Concat(r.Select(Function(v) "<c t=""inlineStr""><is><t>" & Security.SecurityElement.Escape(v) & "</t></is></c>")) & "</row>"
+        Dim ns = "http://schemas.openxmlformats.org/", rels = " xmlns=""" & ns & "package/2006/relationships""><Relationship Id=""rId1"" Type=""" & ns & "officeDocument/2006/relationships/"
+        Dim zips = Reflection.Assembly.Load("System.IO.Compression, Version=4.0.0.0, Culture=neutral, PublicKeyToken=b77a5c561934e089")
+        Dim zip As Object = Activator.CreateInstance(zips.GetType("System.IO.Compression.ZipArchive"), IO.File.Create(file), [Enum].ToObject(zips.GetType("System.IO.Compression.ZipArchiveMode"), 1))
+        For Each part In {({"[Content_Types].xml", "<Types xmlns=""" & ns & "package/2006/content-types""><Default Extension=""rels"" ContentType=""application/vnd.openxmlformats-package.relationships+xml""/><Default Extension=""xml"" ContentType=""application/xml""/><Override PartName=""/xl/workbook.xml"" ContentType=""application/vnd.openxmlformats-officedocument.spreadsheetml.sheet.main+xml""/><Override PartName=""/xl/worksheets/sheet1.xml"" ContentType=""application/vnd.openxmlformats-officedocument.spreadsheetml.worksheet+xml""/></Types>"}),
+                          ({"_rels/.rels", "<Relationships" & rels & "officeDocument"" Target=""xl/workbook.xml""/></Relationships>"}),
+                          ({"xl/workbook.xml", "<workbook xmlns=""" & ns & "spreadsheetml/2006/main"" xmlns:r=""" & ns & "officeDocument/2006/relationships""><sheets><sheet name=""" & sheet & """ sheetId=""1"" r:id=""rId1""/></sheets></workbook>"}),
+                          ({"xl/_rels/workbook.xml.rels", "<Relationships" & rels & "worksheet"" Target=""worksheets/sheet1.xml""/></Relationships>"}),
+                          ({"xl/worksheets/sheet1.xml", "<worksheet xmlns=""" & ns & "spreadsheetml/2006/main""><sheetData>" & row(header) & String.Concat(values.Select(row)) & "</sheetData></worksheet>"})}
+            Using w As New IO.StreamWriter(CType(zip.CreateEntry(part(0)).Open(), IO.Stream))
+                w.Write("<?xml version=""1.0"" encoding=""UTF-8""?>" & part(1))
+            End Using
+        Next
+        zip.Dispose()
+        Return file
+    End Function
+
+    ' Each report's grid lists what the scans and packing lists of the period hold: boxes in (YS1) and out (YS2), a carton in
+    ' (YS3) and out (YS4), on a packing list (YS5), its order (YSZ1) and the carton's size (YSZ3).
+    <Theory>
+    <InlineData("YS1", "Remark", "YRPT-IN")>
+    <InlineData("YS2", "Remark", "YRPT-OUT")>
+    <InlineData("YS3", "PackID", "YPR1")>
+    <InlineData("YS4", "PackID", "YPR1")>
+    <InlineData("YS5", "PackID", "YPR1")>
+    <InlineData("YSZ1", "PONo", "YPOR")>
+    <InlineData("YSZ3", "DimL", "61")>
+    Public Sub Report_ListsThePeriodsRows(code As String, field As String, expected As String)
+        Products()
+        Carton("YPR1", "YPOR", 2)
+        Exec("UPDATE YS_tblPackage SET DimL = 61 WHERE PackID = 'YPR1'")
+        Exec("DELETE FROM YS_tblScan WHERE RowID LIKE 'YRS%'")
+        Exec("DELETE FROM YS_tblPackingItem WHERE MRowID = 'YRP1'")
+        Exec("DELETE FROM YS_tblPacking WHERE MRowID = 'YRP1'")
+        Exec("INSERT INTO YS_tblScan (RowID, iTrans, StoreID1, StoreID2, Barcode, ItemID, ColorID, SizeID, QtyBox, PackID, Remark) VALUES " &
+             "('YRS1', 2, '', 'YK1', '701R40', 'YT1', 'YRED', 'Y40', 1, '', 'YRPT-IN'), ('YRS2', 1, 'YK1', '', '701R40', 'YT1', 'YRED', 'Y40', 1, '', 'YRPT-OUT'), " &
+             "('YRS3', 2, '', 'YK1', 'YPR1', '', '', '', 0, 'YPR1', ''), ('YRS4', 1, 'YK1', '', 'YPR1', '', '', '', 0, 'YPR1', '')")
+        Exec("INSERT INTO YS_tblPacking (MRowID, ObjectID, InvoiceNo) VALUES ('YRP1', 'YC1', 'YRINV')")
+        Exec("INSERT INTO YS_tblPackingItem (RowID, MRowID, PackID) VALUES ('YRP1', 'YRP1', 'YPR1')")
+        Dim screen = Session.Open(code)
+        Session.Press(screen, "btnGrid")
+        Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
+        Assert.Contains(Enumerable.Range(0, grid.RowCount).Select(Function(i) grid.GetRowCellValue(i, field)),
+                        Function(v) CStr(v) = expected OrElse (IsNumeric(v) AndAlso CDec(v) = CDec(expected)))
+    End Sub
 End Class
