@@ -398,4 +398,28 @@ Public Class YSTests
         Assert.Contains(Enumerable.Range(0, grid.RowCount).Select(Function(i) grid.GetRowCellValue(i, field)),
                         Function(v) CStr(v) = expected OrElse (IsNumeric(v) AndAlso CDec(v) = CDec(expected)))
     End Sub
+
+    ' YSP's copy (the header's Copy button): the carton is copied, lines and all, as cartons 2 to 3 of its order, each under a
+    ' new code after the day's highest, even when a lower one was freed by a delete.
+    <Fact>
+    Public Sub Package_CopiesTheCartonAsTheNextNumbers()
+        Products()
+        Carton("YPY1", "YPO7", 4)
+        Exec("DELETE i, p FROM YS_tblPackage p LEFT JOIN YS_tblPackageItem i ON i.PackID = p.PackID WHERE p.PONo = 'YPO7' AND p.PackID <> 'YPY1'")
+        Exec("INSERT INTO YS_tblPackage (PackID, PONo) VALUES (CONCAT(DATE_FORMAT(NOW(), '%y%m%d'), '90001'), 'YPO7'), (CONCAT(DATE_FORMAT(NOW(), '%y%m%d'), '90003'), 'YPO7')")
+        Exec("DELETE FROM YS_tblPackage WHERE PackID = CONCAT(DATE_FORMAT(NOW(), '%y%m%d'), '90001')")
+        Dim screen = Session.Open("YSP")
+        Dim list = Session.Find(Of GridView)(screen, "dgvList")
+        list.FocusedRowHandle = Enumerable.Range(0, list.RowCount).Single(Function(i) CStr(list.GetRowCellValue(i, "PackID")) = "YPY1")
+        Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabList")
+        tabs.SelectedTabPage = tabs.TabPages(1)
+        Dim common = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabCommon")
+        OnDialog(Of YS_frmPackageCopy)(Sub(f)
+                                           Session.Enter(f, "nudPackNo2", 3D)
+                                           Session.Press(f, "btnPrint")
+                                       End Sub, Sub() common.GetType().GetMethod("RaiseHeaderButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(common,
+                                                      {common.CustomHeaderButtons.Cast(Of Object).First(Function(b) "Copy".Equals(b.Tag))}))
+        Assert.Equal("2:4 3:4", Value("SELECT GROUP_CONCAT(p.PackNo, ':', (SELECT CAST(SUM(i.QtyPair) AS SIGNED) FROM YS_tblPackageItem i WHERE i.PackID = p.PackID) ORDER BY p.PackNo SEPARATOR ' ') " &
+                                      "FROM YS_tblPackage p WHERE p.PONo = 'YPO7' AND p.PackID LIKE CONCAT(DATE_FORMAT(NOW(), '%y%m%d'), '9000_')"))
+    End Sub
 End Class

@@ -77,6 +77,11 @@ DELIMITER //
 CREATE FUNCTION YS_fnNewID() RETURNS VARCHAR(20) NOT DETERMINISTIC
     RETURN LEFT(REPLACE(UUID(), '-', ''), 20) //
 
+-- The next carton code of the day: yymmdd and a five-digit number after the day's highest.
+CREATE FUNCTION YS_fnNewPackID() RETURNS VARCHAR(20) NOT DETERMINISTIC READS SQL DATA
+    RETURN (SELECT CONCAT(DATE_FORMAT(NOW(), '%y%m%d'), LPAD(IFNULL(MAX(CAST(SUBSTRING(p.PackID, 7) AS UNSIGNED)), 0) + 1, 5, '0'))
+              FROM YS_tblPackage p WHERE p.PackID LIKE CONCAT(DATE_FORMAT(NOW(), '%y%m%d'), '_____') AND SUBSTRING(p.PackID, 7) REGEXP '^[0-9]+$') //
+
 CREATE PROCEDURE YS_spPackage_Find(IN `Where` TEXT)
 BEGIN
     SET @YS_sql = CONCAT('SELECT P.PackID, P.ObjectID, IFNULL(O.ObjectName1, '''') AS ObjectName1, P.SONo, P.PONo, P.PackNo, ',
@@ -116,10 +121,7 @@ CREATE PROCEDURE YS_spPackage_Save(IN PackID VARCHAR(20), IN ObjectID VARCHAR(30
 BEGIN
     DECLARE vID VARCHAR(20) DEFAULT IFNULL(PackID, '');
     IF iSave = 2 THEN
-        IF vID = '' THEN
-            SELECT CONCAT(DATE_FORMAT(NOW(), '%y%m%d'), LPAD(COUNT(*) + 1, 5, '0')) INTO vID
-              FROM YS_tblPackage p WHERE p.PackID LIKE CONCAT(DATE_FORMAT(NOW(), '%y%m%d'), '%');
-        END IF;
+        IF vID = '' THEN SET vID = YS_fnNewPackID(); END IF;
         INSERT INTO YS_tblPackage (PackID, CreatorID) VALUES (vID, IFNULL(CreatorID, ''));
     END IF;
     UPDATE YS_tblPackage p
@@ -142,9 +144,7 @@ END //
 -- A copy of carton PackID1 (header and lines) as carton number PackNo2 of the same order.
 CREATE PROCEDURE YS_spPackage_Copy(IN PackID1 VARCHAR(20), IN PackNo2 INT, IN CreatorID VARCHAR(20), IN MenuID VARCHAR(10))
 BEGIN
-    DECLARE vID VARCHAR(20);
-    SELECT CONCAT(DATE_FORMAT(NOW(), '%y%m%d'), LPAD(COUNT(*) + 1, 5, '0')) INTO vID
-      FROM YS_tblPackage p WHERE p.PackID LIKE CONCAT(DATE_FORMAT(NOW(), '%y%m%d'), '%');
+    DECLARE vID VARCHAR(20) DEFAULT YS_fnNewPackID();
     INSERT INTO YS_tblPackage (PackID, ObjectID, SONo, PONo, PackNo, KgBag, DimL, DimW, DimH, CreatorID)
     SELECT vID, p.ObjectID, p.SONo, p.PONo, PackNo2, p.KgBag, p.DimL, p.DimW, p.DimH, IFNULL(CreatorID, '') FROM YS_tblPackage p WHERE p.PackID = PackID1;
     INSERT INTO YS_tblPackageItem (RowID, PackID, ItemID, ColorID, SizeID, QtyPair, KgNet, KgGross)

@@ -18,7 +18,7 @@ BEGIN
     PREPARE YS_stmt FROM @YS_sql; EXECUTE YS_stmt; DEALLOCATE PREPARE YS_stmt;
     UPDATE YS_tmpImp t JOIN YS_tblPackage p ON p.ObjectID = t.ObjectID AND p.SONo = t.SONo AND p.PONo = t.PONo AND p.PackNo = t.PackNo
        SET t.PackID = p.PackID;
-    SET @YS_n = (SELECT COUNT(*) FROM YS_tblPackage p WHERE p.PackID LIKE CONCAT(vDay, '%'));
+    SET @YS_n = CAST(SUBSTRING(YS_fnNewPackID(), 7) AS UNSIGNED) - 1;
     UPDATE YS_tmpImp t SET t.IsNew = 1, t.PackID = CONCAT(vDay, LPAD(@YS_n := @YS_n + 1, 5, '0')) WHERE t.PackID = ''
      ORDER BY t.ObjectID, t.SONo, t.PONo, t.PackNo;
     INSERT INTO YS_tblPackage (PackID, ObjectID, SONo, PONo, PackNo, KgBag, DimL, DimW, DimH, CreatorID)
