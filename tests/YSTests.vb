@@ -185,22 +185,27 @@ Public Class YSTests
         Assert.Equal(2L, CLng(Value("SELECT COUNT(*) FROM YS_tblScan WHERE Barcode = '701R40' AND StoreID2 = 'YK1' AND iTrans = 2")))
     End Sub
 
-    ' YSM: a box can't be moved into the store it leaves.
+    ' YSM, then YSR: a box can't be moved into the store it leaves; moved to another, it is taken out of that one.
     <Fact>
-    Public Sub BoxMove_RefusesTheSameStore()
+    Public Sub BoxMoveAndOut_TakeFromTheirStores()
         Products()
-        Exec("DELETE FROM YS_tblScan WHERE ItemID = 'YT1' AND iTrans = 0")
+        Exec("DELETE FROM YS_tblScan WHERE ItemID = 'YT1' AND iTrans IN (0, 1)")
         Dim screen = Session.Open("YSM")
         Session.Enter(screen, "slkStoreID1", "YK1")
         Session.Enter(screen, "slkStoreID2", "YK1")
         KeyEnter(screen, "txtScan", "701R40")
         Session.Enter(screen, "slkStoreID2", "YK2")
         KeyEnter(screen, "txtScan", "701R40")
-        Assert.Equal(1L, CLng(Value("SELECT COUNT(*) FROM YS_tblScan WHERE ItemID = 'YT1' AND iTrans = 0")))
+        Assert.Equal("YK1>YK2", Value("SELECT GROUP_CONCAT(StoreID1, '>', StoreID2) FROM YS_tblScan WHERE ItemID = 'YT1' AND iTrans = 0"))
+        screen = Session.Open("YSR")
+        Session.Enter(screen, "slkStoreID", "YK2")
+        KeyEnter(screen, "txtScan", "701R40")
+        Assert.Equal(1, Session.Find(Of GridView)(screen, "dgvList").RowCount)
+        Assert.Equal("YK2", Value("SELECT StoreID1 FROM YS_tblScan WHERE ItemID = 'YT1' AND iTrans = 1"))
     End Sub
 
-    ' YST, then YSG: a carton of the PO is taken into a store, not twice, and another PO's carton is refused; taken out of
-    ' that store, the stock report (YS6) no longer lists it.
+    ' YST, YSN, then YSG: a carton of the PO is taken into a store, not twice, and another PO's carton is refused; moved to
+    ' another store, it is taken out of that one only, and the stock report (YS6) follows it.
     <Fact>
     Public Sub CartonInAndOut_MoveTheStock()
         Products()
@@ -214,12 +219,22 @@ Public Class YSTests
         Next
         Assert.Equal({"YPC1"}, Listed(screen))
         Assert.Equal({"YPC1"}, Stock())
-        screen = Session.Open("YSG")
+        screen = Session.Open("YSN")
         Session.Enter(screen, "slkStoreID1", "YK2")
+        Session.Enter(screen, "slkStoreID2", "YK1")
         Session.Enter(screen, "txtPONo", "YPO3")
         KeyEnter(screen, "txtPackID", "YPC1")
         Assert.Equal({"YPC1"}, Listed(screen))
         Assert.Empty(Stock())
+        screen = Session.Open("YSG")
+        Session.Enter(screen, "slkStoreID1", "YK2")
+        Session.Enter(screen, "txtPONo", "YPO3")
+        KeyEnter(screen, "txtPackID", "YPC1")
+        Assert.Empty(Listed(screen))
+        Session.Enter(screen, "slkStoreID1", "YK1")
+        KeyEnter(screen, "txtPackID", "YPC1")
+        Assert.Equal({"YPC1"}, Listed(screen))
+        Assert.Equal("", Value("SELECT YS_fnPackStore('YPC1')"))
     End Sub
 
     ''' <summary>The cartons of this test (YPC*) on a scan screen's list.</summary>
