@@ -161,11 +161,14 @@ Public Class YSTests
         Session.Press(screen, "btnSave")
         Assert.Equal(1, CInt(CType(screen, JS_Form).iStatus))
         Assert.Equal("YINV1", Value("SELECT g.InvoiceNo FROM YS_tblPacking g JOIN YS_tblPackingItem k ON k.MRowID = g.MRowID WHERE k.PackID = 'YPK1'"))
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "slkObjectID", "YC1")
+        tabs.GetType().GetMethod("RaiseHeaderButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(tabs, {tabs.CustomHeaderButtons(0)})
         OnDialog(Of YS_frmPackingItem)(Sub(f)
                                            Dim list = Session.Find(Of JS_GridView)(f, "dgvList")
                                            Assert.DoesNotContain("YPK1", Enumerable.Range(0, list.RowCount).Select(Function(i) CStr(list.GetRowCellValue(i, "PackID"))))
                                            f.Close()
-                                       End Sub, Sub() CType(New YS_frmPackingItem With {.ObjectID = "YC1", .MenuAllow = New JS_MenuAllow With {.MenuID = "YSK"}}, Form).ShowDialog())
+                                       End Sub, Sub() Session.Press(screen, "btnPack"))
     End Sub
 
     ' YSV: a product barcode is taken in at once; an item's own barcode waits for the colour and size code; an unknown code is
