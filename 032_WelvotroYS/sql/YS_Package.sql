@@ -77,6 +77,11 @@ DELIMITER //
 CREATE FUNCTION YS_fnNewID() RETURNS VARCHAR(20) NOT DETERMINISTIC
     RETURN LEFT(REPLACE(UUID(), '-', ''), 20) //
 
+-- The next carton code of the day: yymmdd and a five-digit number after the day's highest.
+CREATE FUNCTION YS_fnNewPackID() RETURNS VARCHAR(20) NOT DETERMINISTIC READS SQL DATA
+    RETURN (SELECT CONCAT(DATE_FORMAT(NOW(), '%y%m%d'), LPAD(IFNULL(MAX(CAST(SUBSTRING(p.PackID, 7) AS UNSIGNED)), 0) + 1, 5, '0'))
+              FROM YS_tblPackage p WHERE p.PackID LIKE CONCAT(DATE_FORMAT(NOW(), '%y%m%d'), '_____') AND SUBSTRING(p.PackID, 7) REGEXP '^[0-9]+$') //
+
 CREATE PROCEDURE YS_spPackage_Find(IN `Where` TEXT)
 BEGIN
     SET @YS_sql = CONCAT('SELECT P.PackID, P.ObjectID, IFNULL(O.ObjectName1, '''') AS ObjectName1, P.SONo, P.PONo, P.PackNo, ',
@@ -116,10 +121,7 @@ CREATE PROCEDURE YS_spPackage_Save(IN PackID VARCHAR(20), IN ObjectID VARCHAR(30
 BEGIN
     DECLARE vID VARCHAR(20) DEFAULT IFNULL(PackID, '');
     IF iSave = 2 THEN
-        IF vID = '' THEN
-            SELECT CONCAT(DATE_FORMAT(NOW(), '%y%m%d'), LPAD(COUNT(*) + 1, 5, '0')) INTO vID
-              FROM YS_tblPackage p WHERE p.PackID LIKE CONCAT(DATE_FORMAT(NOW(), '%y%m%d'), '%');
-        END IF;
+        IF vID = '' THEN SET vID = YS_fnNewPackID(); END IF;
         INSERT INTO YS_tblPackage (PackID, CreatorID) VALUES (vID, IFNULL(CreatorID, ''));
     END IF;
     UPDATE YS_tblPackage p
@@ -142,9 +144,7 @@ END //
 -- A copy of carton PackID1 (header and lines) as carton number PackNo2 of the same order.
 CREATE PROCEDURE YS_spPackage_Copy(IN PackID1 VARCHAR(20), IN PackNo2 INT, IN CreatorID VARCHAR(20), IN MenuID VARCHAR(10))
 BEGIN
-    DECLARE vID VARCHAR(20);
-    SELECT CONCAT(DATE_FORMAT(NOW(), '%y%m%d'), LPAD(COUNT(*) + 1, 5, '0')) INTO vID
-      FROM YS_tblPackage p WHERE p.PackID LIKE CONCAT(DATE_FORMAT(NOW(), '%y%m%d'), '%');
+    DECLARE vID VARCHAR(20) DEFAULT YS_fnNewPackID();
     INSERT INTO YS_tblPackage (PackID, ObjectID, SONo, PONo, PackNo, KgBag, DimL, DimW, DimH, CreatorID)
     SELECT vID, p.ObjectID, p.SONo, p.PONo, PackNo2, p.KgBag, p.DimL, p.DimW, p.DimH, IFNULL(CreatorID, '') FROM YS_tblPackage p WHERE p.PackID = PackID1;
     INSERT INTO YS_tblPackageItem (RowID, PackID, ItemID, ColorID, SizeID, QtyPair, KgNet, KgGross)
@@ -257,12 +257,14 @@ BEGIN
     END IF;
 END //
 
--- A carton scan: a known carton is saved (RowID, PackID); an unknown one gives RowID '' and PackID ''.
+-- A carton scan: a known carton of the PO (if one is given) is saved (RowID, PackID) when it is where the scan finds it: in no
+-- store to be put in (iTrans 2), in StoreID1 to be taken out or moved (1, 0). Else RowID '' and PackID ''.
 CREATE PROCEDURE YS_spScanP_Save(IN PackingID VARCHAR(20), IN PackID VARCHAR(20), IN StoreID1 VARCHAR(20), IN StoreID2 VARCHAR(20),
     IN EntryID VARCHAR(50), IN PONo VARCHAR(50), IN Remark VARCHAR(200), IN iTrans TINYINT, IN MenuID VARCHAR(10), IN CreatorID VARCHAR(20))
 BEGIN
     DECLARE vID VARCHAR(20) DEFAULT '';
-    IF EXISTS (SELECT 1 FROM YS_tblPackage p WHERE p.PackID = PackID AND (IFNULL(PONo, '') = '' OR p.PONo = PONo)) THEN
+    IF EXISTS (SELECT 1 FROM YS_tblPackage p WHERE p.PackID = PackID AND (IFNULL(PONo, '') = '' OR p.PONo = PONo))
+       AND YS_fnPackStore(PackID) = IF(IFNULL(iTrans, 0) = 2, '', IFNULL(StoreID1, '')) THEN
         SET vID = YS_fnNewID();
         INSERT INTO YS_tblScan (RowID, iTrans, StoreID1, StoreID2, Barcode, PackID, PackingID, EntryID, PONo, Remark, MenuID, CreatorID)
         VALUES (vID, IFNULL(iTrans, 0), IFNULL(StoreID1, ''), IFNULL(StoreID2, ''), PackID, PackID, IFNULL(PackingID, ''), IFNULL(EntryID, ''),
