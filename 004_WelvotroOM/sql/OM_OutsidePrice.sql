@@ -132,4 +132,65 @@ BEGIN
     DEALLOCATE PREPARE OM_stmt;
 END //
 
+-- The print rows of the price sheets picked under SessionID (CZ_tblSelectedList, Func.ListPrt): z<OutputName>_OM_tmpOutsidePrice.
+CREATE PROCEDURE OM_prtOutsidePrice(IN SessionID VARCHAR(20), IN OutputName VARCHAR(100))
+BEGIN
+    SET @OM_tbl = CONCAT('`z', REPLACE(IFNULL(OutputName, ''), '`', '``'), '_OM_tmpOutsidePrice`');
+    SET @OM_sql = CONCAT('DROP TABLE IF EXISTS ', @OM_tbl);
+    PREPARE OM_stmt FROM @OM_sql; EXECUTE OM_stmt; DEALLOCATE PREPARE OM_stmt;
+    SET @OM_sql = CONCAT('CREATE TABLE ', @OM_tbl, ' AS SELECT p.MRowID, p.PriceID, p.BranchID, p.ApplyID, p.Date1, p.Date2, p.Memo1, p.Memo2, ',
+        'i.RowID, i.ItemID, IFNULL(c.ItemName1, '''') AS ItemName1, i.ColorID, i.SizeID, i.UMID, i.QtyUM, i.UnitUM ',
+        'FROM OM_tblOutsidePrice p JOIN OM_tblOutsidePriceItem i ON i.MRowID = p.MRowID LEFT JOIN CL_tblItemList c ON c.ItemID = i.ItemID ',
+        'WHERE p.MRowID IN (SELECT s.MRowID FROM CZ_tblSelectedList s WHERE s.SessionID = ?) ORDER BY p.PriceID, i.RowID');
+    PREPARE OM_stmt FROM @OM_sql; EXECUTE OM_stmt USING SessionID; DEALLOCATE PREPARE OM_stmt;
+END //
+
+-- The outsourcing unit price of a line on vDate (0 when no sheet prices it): of the approved, open sheets of the branch (or of
+-- every branch) whose dates hold vDate and that list the vendor or no vendor at all, the item's price for the line's colour, size
+-- and unit (a blank colour or size on the sheet fits any) from the largest "quantity from" the line reaches; the more specific
+-- and the later sheet first.
+CREATE FUNCTION OM_fnOutsidePrice(vDate DATE, vBranchID VARCHAR(10), vObjectID VARCHAR(50), vItemID VARCHAR(50), vColorID VARCHAR(50),
+    vSizeID VARCHAR(50), vUMID VARCHAR(50), vQty DECIMAL(18,4)) RETURNS DECIMAL(18,4)
+READS SQL DATA
+BEGIN
+    RETURN IFNULL((SELECT i.UnitUM FROM OM_tblOutsidePrice p JOIN OM_tblOutsidePriceItem i ON i.MRowID = p.MRowID
+         WHERE p.iApp >= 3 AND p.iClosed = 0 AND vDate BETWEEN p.Date1 AND p.Date2 AND p.BranchID IN ('', IFNULL(vBranchID, ''))
+           AND (EXISTS (SELECT 1 FROM OM_tblOutsidePriceObj o WHERE o.MRowID = p.MRowID AND o.ObjectID = vObjectID)
+                OR NOT EXISTS (SELECT 1 FROM OM_tblOutsidePriceObj o WHERE o.MRowID = p.MRowID))
+           AND i.ItemID = vItemID AND i.ColorID IN ('', IFNULL(vColorID, '')) AND i.SizeID IN ('', IFNULL(vSizeID, ''))
+           AND (IFNULL(vUMID, '') = '' OR i.UMID IN ('', vUMID)) AND i.QtyUM <= IFNULL(vQty, 0)
+         ORDER BY (i.ColorID <> '') + (i.SizeID <> '') DESC, i.QtyUM DESC, p.Date1 DESC, i.RowID DESC LIMIT 1), 0);
+END //
+
+-- OM_clsOrder's price button: the outsourcing order's lines staged under SessionID (MM_tmpOrderF) take the sheets' price of the order
+-- date; a line no sheet prices keeps its own. Returns the staged lines as MM_spOrderF_Load does.
+CREATE PROCEDURE OM_spOutsidePrice_Set1(IN SessionID VARCHAR(20), IN `Date` DATE, IN BranchID VARCHAR(10), IN ObjectID VARCHAR(50))
+BEGIN
+    UPDATE MM_tmpOrderF t
+       SET t.CostOM = OM_fnOutsidePrice(`Date`, BranchID, ObjectID, t.FItemID, t.FColorID, t.FSizeID, t.UMID, t.QtyUM)
+     WHERE t.SessionID = SessionID AND OM_fnOutsidePrice(`Date`, BranchID, ObjectID, t.FItemID, t.FColorID, t.FSizeID, t.UMID, t.QtyUM) > 0;
+    UPDATE MM_tmpOrderF t SET t.AmtBefVat = ROUND(t.QtyUM * t.CostOM, 0) WHERE t.SessionID = SessionID;
+    CALL MM_spOrderF_Load(SessionID, TRUE);
+END //
+
+-- The same for the products received or returned (OF, OT), staged under SessionID in MM_tmpProductF, returned as MM_spProductF_Load does.
+CREATE PROCEDURE OM_spOutsidePrice_Set2(IN SessionID VARCHAR(20), IN `Date` DATE, IN BranchID VARCHAR(10), IN ObjectID VARCHAR(50))
+BEGIN
+    UPDATE MM_tmpProductF t
+       SET t.CostOM = OM_fnOutsidePrice(`Date`, BranchID, ObjectID, t.FItemID, t.FColorID, t.FSizeID, t.UMID, t.QtyUM)
+     WHERE t.SessionID = SessionID AND OM_fnOutsidePrice(`Date`, BranchID, ObjectID, t.FItemID, t.FColorID, t.FSizeID, t.UMID, t.QtyUM) > 0;
+    UPDATE MM_tmpProductF t SET t.AmtBefVat = ROUND(t.QtyUM * t.CostOM, 0) WHERE t.SessionID = SessionID;
+    CALL MM_spProductF_Load(SessionID, TRUE);
+END //
+
+-- The same for an outsourcing invoice's lines staged under SessionID (OM_tmpInvoiceItem), returned as OM_spInvoiceItem_Load does.
+CREATE PROCEDURE OM_spOutsidePrice_Set3(IN SessionID VARCHAR(20), IN PriceDate DATE, IN BranchID VARCHAR(10), IN ObjectID VARCHAR(50))
+BEGIN
+    UPDATE OM_tmpInvoiceItem t
+       SET t.CostOM = OM_fnOutsidePrice(PriceDate, BranchID, ObjectID, t.FItemID, t.FColorID, t.FSizeID, t.UMID, t.QtyUM)
+     WHERE t.SessionID = SessionID AND OM_fnOutsidePrice(PriceDate, BranchID, ObjectID, t.FItemID, t.FColorID, t.FSizeID, t.UMID, t.QtyUM) > 0;
+    UPDATE OM_tmpInvoiceItem t SET t.AmtBefVat = ROUND(t.QtyUM * t.CostOM, 0) WHERE t.SessionID = SessionID;
+    CALL OM_spInvoiceItem_Load(SessionID, TRUE);
+END //
+
 DELIMITER ;

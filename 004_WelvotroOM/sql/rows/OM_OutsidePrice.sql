@@ -2,7 +2,7 @@
 -- OM_spOutsidePriceItem_Load's and OM_spOutsidePriceObj_Load's columns (6 combo, 10 search), and the sheet's "applies to" list.
 -- IGNORE: WM's norm-cost sheet reads the same ApplyID list.
 INSERT IGNORE INTO AP_tblSystemList (FilterID, CodeID, CodeName1, CodeName2, iRow) VALUES
-('ApplyID', 'M01', N'Tất cả nhà gia công', 'All vendors', 1), ('ApplyID', 'M02', N'Nhà gia công trong danh sách', 'Listed vendors', 2);
+('ApplyID', 'M01', N'Áp dụng chung', 'General', 1);
 INSERT INTO AP_tblFindBar (FindID, DataFind, DataField, DataType, DataCaption1, DataCaption2, DataFunc, iRow) VALUES
 ('OP', 'PriceID', 'PriceID', 4, N'Số bảng giá', 'Number', 'Like', 1), ('OP', 'Date1', 'Date1', 3, N'Từ ngày', 'From', '>=', 2),
 ('OP', 'Date2', 'Date2', 3, N'Đến ngày', 'To', '>=', 3), ('OP', 'BranchID', 'BranchID', 4, N'Chi nhánh', 'Branch', 'Like', 4),
