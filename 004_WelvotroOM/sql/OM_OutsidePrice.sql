@@ -89,11 +89,14 @@ BEGIN
      ORDER BY i.RowID;
 END //
 
+-- The screen's blank entry row (no item) is not a line.
 CREATE PROCEDURE OM_spOutsidePriceItem_Save(IN SessionID VARCHAR(20), IN ItemID VARCHAR(50), IN ColorID VARCHAR(50), IN SizeID VARCHAR(50),
     IN UMID VARCHAR(50), IN QtyUM DECIMAL(18,4), IN UnitUM DECIMAL(18,4))
 BEGIN
+    IF IFNULL(ItemID, '') <> '' THEN
     INSERT INTO OM_tblOutsidePriceItem (SessionID, ItemID, ColorID, SizeID, UMID, QtyUM, UnitUM)
     VALUES (SessionID, IFNULL(ItemID, ''), IFNULL(ColorID, ''), IFNULL(SizeID, ''), IFNULL(UMID, ''), IFNULL(QtyUM, 0), IFNULL(UnitUM, 0));
+    END IF;
 END //
 
 CREATE PROCEDURE OM_spOutsidePriceObj_Load(IN MRowID VARCHAR(20), IN IsTemp BOOLEAN)
@@ -107,7 +110,9 @@ END //
 
 CREATE PROCEDURE OM_spOutsidePriceObj_Save(IN SessionID VARCHAR(20), IN ObjectID VARCHAR(50))
 BEGIN
+    IF IFNULL(ObjectID, '') <> '' THEN
     INSERT INTO OM_tblOutsidePriceObj (SessionID, ObjectID) VALUES (SessionID, IFNULL(ObjectID, ''));
+    END IF;
 END //
 
 -- The lines of the Excel sheet that AP_ImportExcel saved as z<OutputName>_OM_tmpOutsidePriceItem.

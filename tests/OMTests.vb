@@ -1,0 +1,136 @@
+Imports DevExpress.XtraGrid.Views.Grid
+
+' OM's outsourcing screens as the user drives them: the price sheet OP, its price taken by an order (OO) and set again on a
+' period's orders (OM91).
+<Collection("Program")>
+Public Class OMTests
+    Private Const Item = "T8OF", Vendor = "T8OV", Other = "T8OW"
+
+    Private Shared Sub Exec(sql As String)
+        With JS_SVR
+            .SqlCmdType = CommandType.Text
+            .SqlText = sql
+            .SqlParaClear()
+            .ExecNonTrans()
+        End With
+    End Sub
+
+    Private Shared Function Rows(sql As String) As String()
+        With JS_SVR
+            .SqlCmdType = CommandType.Text
+            .SqlText = sql
+            .SqlParaClear()
+            Return .ReturnDataTable().Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray()
+        End With
+    End Function
+
+    Private Shared Sub Invoke(target As Object, method As String, ParamArray args As Object())
+        target.GetType().GetMethod(method, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic).Invoke(target, args)
+    End Sub
+
+    ' Two vendors, a product made outside (iItem 7) in unit CAI, a stage and a store; the test sheets and orders cleared.
+    Private Shared Sub Clear()
+        Exec("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, IsVendor) VALUES ('" & Vendor & "', 'Nhà gia công thử', 1), ('" & Other & "', 'Nhà gia công khác', 1)")
+        Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1, UMID, UMID1, Factor, Factor1, iItem, StoreID) VALUES ('" & Item & "', 'Áo gia công thử', 'CAI', 'CAI', 1, 1, 7, 'T8OK')")
+        Exec("INSERT IGNORE INTO CL_tblStoreList (StoreID, StoreName1, iStore) VALUES ('T8OK', 'Kho gia công thử', 0)")
+        Exec("INSERT IGNORE INTO CL_tblPMStage (StageID, StageName1) VALUES ('T8OS', 'Công đoạn thử')")
+        Exec("INSERT IGNORE INTO CL_tblItemUM (UMID, UMName1) VALUES ('CAI', 'Cái')")
+        For Each t In {"OM_tblOutsidePriceItem", "OM_tblOutsidePriceObj"}
+            Exec("DELETE FROM " & t & " WHERE MRowID IN (SELECT MRowID FROM OM_tblOutsidePrice WHERE PriceID LIKE 'T8P%')")
+        Next
+        Exec("DELETE FROM OM_tblOutsidePrice WHERE PriceID LIKE 'T8P%'")
+        Exec("DELETE FROM MM_tblOrderF WHERE FItemID = '" & Item & "'")
+        Exec("DELETE FROM MM_tblOrder WHERE ObjectID = '" & Vendor & "'")
+        JS_dtObject = Nothing : JS_dtItem = Nothing : JS_dtStore = Nothing : JS_dtUnit = Nothing
+    End Sub
+
+    ' An approved sheet of today for the product: price a unit from each quantity, for the vendors listed (none: every vendor).
+    Private Shared Sub Sheet(id As String, vendors As String(), ParamArray tiers As Decimal())
+        Exec("INSERT INTO OM_tblOutsidePrice (MRowID, PriceID, Date1, Date2, Memo1, iApp) VALUES ('" & id & "', '" & id & "', CURDATE(), CURDATE(), 'Thử', 3)")
+        For i = 0 To tiers.Length - 1 Step 2
+            Exec("INSERT INTO OM_tblOutsidePriceItem (MRowID, ItemID, UMID, QtyUM, UnitUM) VALUES ('" & id & "', '" & Item & "', 'CAI', " & tiers(i) & ", " & tiers(i + 1) & ")")
+        Next
+        For Each v In vendors
+            Exec("INSERT INTO OM_tblOutsidePriceObj (MRowID, ObjectID) VALUES ('" & id & "', '" & v & "')")
+        Next
+    End Sub
+
+    Private Shared Sub Save(screen As Form)
+        Using Session.Answer(DialogResult.Cancel)
+            Session.Press(screen, "btnSave")
+        End Using
+    End Sub
+
+    ' Shows the document page of the screen's row whose field is value, as a double-click on the list does.
+    Private Shared Sub Pick(screen As Form, field As String, value As String)
+        Dim list = Session.Find(Of GridView)(screen, "dgvList")
+        list.FocusedRowHandle = Enumerable.Range(0, list.RowCount).Single(Function(i) CStr(list.GetRowCellValue(i, field)) = value)
+        Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabList")
+        tabs.SelectedTabPage = Session.Find(Of DevExpress.XtraTab.XtraTabPage)(screen, "pageDoc")
+        Application.DoEvents()
+    End Sub
+
+    <Fact>
+    Public Sub OutsidePrice_SavesTheSheetWithItsItemsAndVendorsAndItComesBackOnReopen()
+        Clear()
+        Dim screen = Session.Open("OP")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "txtPriceID", "T8P-1")
+        Session.Enter(screen, "txtMemo1", "Bảng giá thử")
+        Dim items = Session.Find(Of GridView)(screen, "dgvItem")
+        Invoke(items, "OnClick", EventArgs.Empty)
+        items.SetRowCellValue(0, "ItemID", Item)
+        items.SetRowCellValue(0, "UMID", "CAI")
+        items.SetRowCellValue(0, "UnitUM", 90D)
+        Dim vendors = Session.Find(Of GridView)(screen, "dgvObj")
+        Invoke(vendors, "OnClick", EventArgs.Empty)
+        vendors.SetRowCellValue(0, "ObjectID", Vendor)
+        Save(screen)
+        Assert.Equal({Item & " " & Vendor}, Rows("SELECT CONCAT(i.ItemID, ' ', o.ObjectID) FROM OM_tblOutsidePrice p JOIN OM_tblOutsidePriceItem i ON i.MRowID = p.MRowID JOIN OM_tblOutsidePriceObj o ON o.MRowID = p.MRowID WHERE p.PriceID = 'T8P-1'"))
+        Dim reopened = Session.Open("OP")
+        Pick(reopened, "PriceID", "T8P-1")
+        items = Session.Find(Of GridView)(reopened, "dgvItem")
+        Assert.Equal(Item & " CAI 90", items.GetRowCellValue(0, "ItemID") & " " & items.GetRowCellValue(0, "UMID") & " " & CDec(items.GetRowCellValue(0, "UnitUM")).ToString("0.##"))
+        Assert.Equal(Vendor, CStr(Session.Find(Of GridView)(reopened, "dgvObj").GetRowCellValue(0, "ObjectID")))
+    End Sub
+
+    ' The order's price button: of the sheets that apply to the vendor (those listing it or no one) the price of the largest
+    ' quantity the line reaches; the sheet listing another vendor only is passed over.
+    <Fact>
+    Public Sub OrderPrice_TakesTheVendorsSheetPriceOfTheQuantityReached()
+        Clear()
+        Sheet("T8P-A", {}, 0D, 100D, 30D, 90D, 50D, 80D)
+        Sheet("T8P-B", {Other}, 0D, 40D)
+        Dim screen = Session.Open("OO")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "slkObjectID", Vendor)
+        Session.Enter(screen, "txtMemo1", "Gia công thử")
+        Session.Enter(screen, "cmbStageID", "T8OS")
+        Dim lines = Session.Find(Of GridView)(screen, "dgbItemF")
+        Invoke(lines, "OnClick", EventArgs.Empty)
+        lines.SetRowCellValue(0, "FItemID", Item)
+        lines.SetRowCellValue(0, "UMID", "CAI")
+        lines.SetRowCellValue(0, "QtyUM", 40D)
+        Invoke(Session.Find(Of Control)(screen, "btnPrice"), "OnClick", EventArgs.Empty)
+        lines = Session.Find(Of GridView)(screen, "dgbItemF")
+        Assert.Equal("90 3600", CDec(lines.GetRowCellValue(0, "CostOM")).ToString("0.##") & " " & CDec(lines.GetRowCellValue(0, "AmtBefVat")).ToString("0.##"))
+    End Sub
+
+    ' OM91 loads the vendor's open orders of the period with the sheets' price, marks the lines whose price changes and writes
+    ' their new price and amount into the orders.
+    <Fact>
+    Public Sub PriceReset_WritesTheSheetsPriceIntoTheVendorsOrders()
+        Clear()
+        Sheet("T8P-A", {Vendor}, 0D, 90D)
+        Exec("INSERT INTO MM_tblOrder (MRowID, OrderID, OrderDate, ObjectID, BranchID, TransID, Memo1) VALUES ('T8OO1', 'T8OO-1', CURDATE(), '" & Vendor & "', '" & JS_BranchID & "', 'OO', 'Thử')")
+        Exec("INSERT INTO MM_tblOrderF (RowID, MRowID, FItemID, UMID, QtyUM, QtyUM1, CostOM, AmtBefVat) VALUES ('T8OO1F', 'T8OO1', '" & Item & "', 'CAI', 40, 40, 10, 400)")
+        Dim screen = Session.Open("OM91")
+        Session.Enter(screen, "txtObjectID", Vendor)
+        Session.Enter(screen, "cmbTransID", "OO")
+        Session.Enter(screen, "cmbPeriodID", Today.ToString("yyyy/MM"))
+        Session.Press(screen, "btnAdd")
+        Session.Press(screen, "btnEdit")
+        Session.Press(screen, "btnSave")
+        Assert.Equal({"90 3600"}, Rows("SELECT CONCAT(FORMAT(CostOM, 0), ' ', ROUND(AmtBefVat)) FROM MM_tblOrderF WHERE RowID = 'T8OO1F'"))
+    End Sub
+End Class
