@@ -1,7 +1,7 @@
 Imports DevExpress.XtraGrid.Views.Grid
 
 ' OM's outsourcing screens as the user drives them: the price sheet OP, its price taken by an order (OO) and set again on a
-' period's orders (OM91).
+' period's orders (OM91), the invoice OV billing a receipt's lines.
 <Collection("Program")>
 Public Class OMTests
     Private Const Item = "T8OF", Vendor = "T8OV", Other = "T8OW"
@@ -53,6 +53,26 @@ Public Class OMTests
         For Each v In vendors
             Exec("INSERT INTO OM_tblOutsidePriceObj (MRowID, ObjectID) VALUES ('" & id & "', '" & v & "')")
         Next
+    End Sub
+
+    Private Shared Sub OnDialog(Of T As Form)(work As Action(Of T), open As Action)
+        Dim failed As Exception = Nothing
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   Dim f = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible)
+                                   If f Is Nothing Then Return
+                                   timer.Stop()
+                                   Try
+                                       work(f)
+                                   Catch ex As Exception
+                                       failed = ex
+                                   End Try
+                                   If f.Visible AndAlso f.Modal AndAlso f.DialogResult = DialogResult.None Then f.DialogResult = DialogResult.Cancel
+                               End Sub
+        timer.Start()
+        open()
+        timer.Dispose()
+        If failed IsNot Nothing Then Throw failed
     End Sub
 
     Private Shared Sub Save(screen As Form)
@@ -132,5 +152,51 @@ Public Class OMTests
         Session.Press(screen, "btnEdit")
         Session.Press(screen, "btnSave")
         Assert.Equal({"90 3600"}, Rows("SELECT CONCAT(FORMAT(CostOM, 0), ' ', ROUND(AmtBefVat)) FROM MM_tblOrderF WHERE RowID = 'T8OO1F'"))
+    End Sub
+
+    ' A receipt of 40 of the product from the vendor, priced 90 and with no VAT invoice yet (as OF saves it), is taken into a new
+    ' invoice through its picker (its receipts, then their lines), taxed and saved; the line comes back on reopen and is billed.
+    <Fact>
+    Public Sub Invoice_TakesTheReceiptsLinesAndTheyComeBackOnReopen()
+        Clear()
+        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('T8D1', 'Phải trả thử', 3), ('T8V1', 'Thuế thử', 4)")
+        Exec("INSERT IGNORE INTO CL_tblPaymentList (PaymentID, PaymentName1) VALUES ('T8PT', 'Thanh toán thử')")
+        Exec("INSERT IGNORE INTO CL_tblVatList (VatID, VatName1, VatPer) VALUES ('T8V10', 'Thuế 10% thử', 10)")
+        Exec("UPDATE CL_tblObjectList SET IsEmployee = 1 WHERE ObjectID = '" & Vendor & "'")
+        For Each t In {"OM_tblInvoiceItem", "OM_tblInvoice", "GA_tblEntry"}
+            Exec("DELETE FROM " & t & " WHERE MRowID IN (SELECT e.MRowID FROM (SELECT MRowID FROM GA_tblEntry WHERE ObjectID = '" & Vendor & "') e)")
+        Next
+        Exec("DELETE FROM MM_tblProductF WHERE MRowID = 'T8OF1'")
+        Exec("DELETE FROM MM_tblProduct WHERE MRowID = 'T8OF1'")
+        Exec("INSERT INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, ObjectID, BranchID, TransID, iData, iApp) VALUES ('T8OF1', 'T8OF-1', CURDATE(), '" & Vendor & "', '" & JS_BranchID & "', 'OF', 1, 3)")
+        Exec("INSERT INTO MM_tblProduct (MRowID, PaymentID, DebtAcctID, VatAcctID, IsNoneVat) VALUES ('T8OF1', 'T8PT', 'T8D1', 'T8V1', 1)")
+        Exec("INSERT INTO MM_tblProductF (RowID, MRowID, FItemID, UMID, QtyUM, QtyUM1, CostOM, AmtBefVat) VALUES ('T8OF1F', 'T8OF1', '" & Item & "', 'CAI', 40, 40, 90, 3600)")
+        JS_dtAcct = Nothing : JS_dtVat = Nothing
+        Dim screen = Session.Open("OV")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "txtDocumentID", "T8OV-1")
+        Session.Enter(screen, "slkObjectID", Vendor)
+        Session.Enter(screen, "txtMemo1", "Hóa đơn gia công thử")
+        Session.Enter(screen, "slkStaffID", Vendor)
+        Session.Enter(screen, "cmbPaymentID", "T8PT")
+        Session.Enter(screen, "cmbDebtAcctID", "T8D1")
+        Session.Enter(screen, "cmbVatAcctID", "T8V1")
+        Dim picker = Session.Find(Of DevExpress.XtraEditors.ButtonEdit)(screen, "txtOFID")
+        OnDialog(Of Welvotro.OM.OM_frmInvoiceGOF)(Sub(f)
+                                          Session.Find(Of GridView)(f, "dgvList").SelectRow(0)
+                                          Session.Press(f, "btnGrid")
+                                          Session.Find(Of GridView)(f, "dgvItem").SelectRow(0)
+                                          Session.Press(f, "btnPivot")
+                                      End Sub, Sub() picker.PerformClick(picker.Properties.Buttons(0)))
+        Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
+        lines.SetRowCellValue(0, "VatID", "T8V10")
+        Save(screen)
+        Assert.Equal({"T8OV-1 T8OF1F"}, Rows("SELECT CONCAT(e.DocumentID, ' ', i.RowID) FROM OM_tblInvoiceItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID"))
+        Dim reopened = Session.Open("OV")
+        Pick(reopened, "DocumentID", "T8OV-1")
+        lines = Session.Find(Of GridView)(reopened, "dgvItem")
+        Assert.Equal("T8OF-1 " & Item & " 40 90 T8V10 360", lines.GetRowCellValue(0, "OFID") & " " & lines.GetRowCellValue(0, "FItemID") & " " &
+                     CDec(lines.GetRowCellValue(0, "QtyUM")).ToString("0.##") & " " & CDec(lines.GetRowCellValue(0, "CostOM")).ToString("0.##") & " " &
+                     lines.GetRowCellValue(0, "VatID") & " " & CDec(lines.GetRowCellValue(0, "AmtOfVat")).ToString("0.##"))
     End Sub
 End Class

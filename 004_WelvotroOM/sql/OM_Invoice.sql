@@ -114,7 +114,7 @@ END //
 -- The lines of an invoice, or (IsTemp) the lines staged under the session given as MRowID.
 CREATE PROCEDURE OM_spInvoiceItem_Load(IN MRowID VARCHAR(20), IN IsTemp BOOLEAN)
 BEGIN
-    SELECT q.RowID, q.MRowID, q.OFMRowID, q.OFID, q.OFDate, q.FItemID, IFNULL(c.ItemName1, '') AS ItemName1, q.FColorID, q.FSizeID,
+    SELECT q.RowID, q.MRowID, q.OFMRowID, q.OFID, q.OFID AS DocumentID, q.OFDate, q.FItemID, IFNULL(c.ItemName1, '') AS ItemName1, q.FColorID, q.FSizeID,
            q.UMID, q.QtyUM, q.CostOM, q.AmtBefVat, q.VatID, q.AmtOfVat, q.AmtBefVat + q.AmtOfVat AS AmtAftVat, q.IsOT, q.Remark1, q.Remark2
       FROM (SELECT i.RowID, i.MRowID, i.OFMRowID, i.OFID, i.OFDate, i.FItemID, i.FColorID, i.FSizeID, i.UMID, i.QtyUM, i.CostOM, i.AmtBefVat,
                    i.VatID, i.AmtOfVat, i.IsOT, i.Remark1, i.Remark2
