@@ -75,6 +75,21 @@ Public Class OMTests
         If failed IsNot Nothing Then Throw failed
     End Sub
 
+    ' The vendor's order T8OO-1 of 100 of the product due today and a receipt T8OF-1 of 40 of it at 90 with no VAT invoice yet, as
+    ' OO and OF save them; earlier invoices of the vendor removed.
+    Private Shared Sub Receipt()
+        For Each t In {"OM_tblInvoiceItem", "OM_tblInvoice", "GA_tblEntry"}
+            Exec("DELETE FROM " & t & " WHERE MRowID IN (SELECT e.MRowID FROM (SELECT MRowID FROM GA_tblEntry WHERE ObjectID = '" & Vendor & "') e)")
+        Next
+        Exec("DELETE FROM MM_tblProductF WHERE MRowID = 'T8OF1'")
+        Exec("DELETE FROM MM_tblProduct WHERE MRowID = 'T8OF1'")
+        Exec("INSERT INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, ObjectID, BranchID, TransID, iData, iApp) VALUES ('T8OF1', 'T8OF-1', CURDATE(), '" & Vendor & "', '" & JS_BranchID & "', 'OF', 1, 3)")
+        Exec("INSERT INTO MM_tblProduct (MRowID, PaymentID, DebtAcctID, VatAcctID, IsNoneVat) VALUES ('T8OF1', 'T8PT', 'T8D1', 'T8V1', 1)")
+        Exec("INSERT INTO MM_tblOrder (MRowID, OrderID, OrderDate, ObjectID, BranchID, TransID, Memo1, StageID) VALUES ('T8OO1', 'T8OO-1', CURDATE(), '" & Vendor & "', '" & JS_BranchID & "', 'OO', 'Thử', 'T8OS')")
+        Exec("INSERT INTO MM_tblOrderF (RowID, MRowID, FItemID, UMID, QtyUM, QtyUM1, CostOM, AmtBefVat, DateTime2) VALUES ('T8OO1F', 'T8OO1', '" & Item & "', 'CAI', 100, 100, 90, 9000, CURDATE())")
+        Exec("INSERT INTO MM_tblProductF (RowID, MRowID, MOMRowID, FItemID, UMID, QtyUM, QtyUM1, CostOM, AmtBefVat) VALUES ('T8OF1F', 'T8OF1', 'T8OO1', '" & Item & "', 'CAI', 40, 40, 90, 3600)")
+    End Sub
+
     Private Shared Sub Save(screen As Form)
         Using Session.Answer(DialogResult.Cancel)
             Session.Press(screen, "btnSave")
@@ -163,14 +178,7 @@ Public Class OMTests
         Exec("INSERT IGNORE INTO CL_tblPaymentList (PaymentID, PaymentName1) VALUES ('T8PT', 'Thanh toán thử')")
         Exec("INSERT IGNORE INTO CL_tblVatList (VatID, VatName1, VatPer) VALUES ('T8V10', 'Thuế 10% thử', 10)")
         Exec("UPDATE CL_tblObjectList SET IsEmployee = 1 WHERE ObjectID = '" & Vendor & "'")
-        For Each t In {"OM_tblInvoiceItem", "OM_tblInvoice", "GA_tblEntry"}
-            Exec("DELETE FROM " & t & " WHERE MRowID IN (SELECT e.MRowID FROM (SELECT MRowID FROM GA_tblEntry WHERE ObjectID = '" & Vendor & "') e)")
-        Next
-        Exec("DELETE FROM MM_tblProductF WHERE MRowID = 'T8OF1'")
-        Exec("DELETE FROM MM_tblProduct WHERE MRowID = 'T8OF1'")
-        Exec("INSERT INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, ObjectID, BranchID, TransID, iData, iApp) VALUES ('T8OF1', 'T8OF-1', CURDATE(), '" & Vendor & "', '" & JS_BranchID & "', 'OF', 1, 3)")
-        Exec("INSERT INTO MM_tblProduct (MRowID, PaymentID, DebtAcctID, VatAcctID, IsNoneVat) VALUES ('T8OF1', 'T8PT', 'T8D1', 'T8V1', 1)")
-        Exec("INSERT INTO MM_tblProductF (RowID, MRowID, FItemID, UMID, QtyUM, QtyUM1, CostOM, AmtBefVat) VALUES ('T8OF1F', 'T8OF1', '" & Item & "', 'CAI', 40, 40, 90, 3600)")
+        Receipt()
         JS_dtAcct = Nothing : JS_dtVat = Nothing
         Dim screen = Session.Open("OV")
         Session.Press(screen, "btnAdd")
@@ -198,5 +206,25 @@ Public Class OMTests
         Assert.Equal("T8OF-1 " & Item & " 40 90 T8V10 360", lines.GetRowCellValue(0, "OFID") & " " & lines.GetRowCellValue(0, "FItemID") & " " &
                      CDec(lines.GetRowCellValue(0, "QtyUM")).ToString("0.##") & " " & CDec(lines.GetRowCellValue(0, "CostOM")).ToString("0.##") & " " &
                      lines.GetRowCellValue(0, "VatID") & " " & CDec(lines.GetRowCellValue(0, "AmtOfVat")).ToString("0.##"))
+    End Sub
+
+    ' Each report run as a grid on today's documents: the receipt against the order, what is left to deliver, the order's cost, the
+    ' lines for the pivot and the vendor's progress.
+    <Theory>
+    <InlineData("OM43", "dgbGrid", "DocumentID", "T8OF-1", "QtyUM1", "40")>
+    <InlineData("OM45", "dgbGrid", "MOID", "T8OO-1", "QtyBal", "60")>
+    <InlineData("OM48", "dgbGrid", "DocumentID", "T8OO-1", "AmtBefVat", "3600")>
+    <InlineData("OM49", "dgbGrid", "DocumentID", "T8OF-1", "QtyOF", "40")>
+    <InlineData("OM59", "dgvGrid", "DocumentID", "T8OO-1", "ProgPer", "40")>
+    Public Sub Report_ShowsTheReceiptAgainstItsOrder(code As String, grid As String, key As String, value As String, field As String, expected As String)
+        Clear()
+        Receipt()
+        Dim screen = Session.Open(code)
+        Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date1 = Today
+        Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date2 = Today
+        Session.Press(screen, "btnGrid")
+        Dim rows = Session.Find(Of GridView)(screen, grid)
+        Dim row = Enumerable.Range(0, rows.RowCount).Single(Function(i) CStr(rows.GetRowCellValue(i, key)) = value)
+        Assert.Equal(expected, CDec(rows.GetRowCellValue(row, field)).ToString("0.##"))
     End Sub
 End Class
