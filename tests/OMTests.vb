@@ -46,7 +46,7 @@ Public Class OMTests
 
     ' An approved sheet of today for the product: price a unit from each quantity, for the vendors listed (none: every vendor).
     Private Shared Sub Sheet(id As String, vendors As String(), ParamArray tiers As Decimal())
-        Exec("INSERT INTO OM_tblOutsidePrice (MRowID, PriceID, Date1, Date2, Memo1, iApp) VALUES ('" & id & "', '" & id & "', CURDATE(), CURDATE(), 'Thử', 3)")
+        Exec("INSERT INTO OM_tblOutsidePrice (MRowID, PriceID, ApplyID, Date1, Date2, Memo1, iApp) VALUES ('" & id & "', '" & id & "', 'M01', CURDATE(), CURDATE(), 'Thử', 3)")
         For i = 0 To tiers.Length - 1 Step 2
             Exec("INSERT INTO OM_tblOutsidePriceItem (MRowID, ItemID, UMID, QtyUM, UnitUM) VALUES ('" & id & "', '" & Item & "', 'CAI', " & tiers(i) & ", " & tiers(i + 1) & ")")
         Next
@@ -127,6 +127,19 @@ Public Class OMTests
         items = Session.Find(Of GridView)(reopened, "dgvItem")
         Assert.Equal(Item & " CAI 90", items.GetRowCellValue(0, "ItemID") & " " & items.GetRowCellValue(0, "UMID") & " " & CDec(items.GetRowCellValue(0, "UnitUM")).ToString("0.##"))
         Assert.Equal(Vendor, CStr(Session.Find(Of GridView)(reopened, "dgvObj").GetRowCellValue(0, "ObjectID")))
+    End Sub
+
+    ' Ctrl+N on a sheet copies it into a new one with its items and vendors, saved under its own number.
+    <Fact>
+    Public Sub OutsidePrice_CopySavesANewSheetWithTheSameItemsAndVendors()
+        Clear()
+        Sheet("T8P-A", {Vendor}, 0D, 90D)
+        Dim screen = Session.Open("OP")
+        Pick(screen, "PriceID", "T8P-A")
+        Invoke(screen, "OnKeyDown", New KeyEventArgs(Keys.Control Or Keys.N))
+        Session.Enter(screen, "txtPriceID", "T8P-C")
+        Save(screen)
+        Assert.Equal({Item & " 90 " & Vendor}, Rows("SELECT CONCAT(i.ItemID, ' ', ROUND(i.UnitUM), ' ', o.ObjectID) FROM OM_tblOutsidePrice p JOIN OM_tblOutsidePriceItem i ON i.MRowID = p.MRowID JOIN OM_tblOutsidePriceObj o ON o.MRowID = p.MRowID WHERE p.PriceID = 'T8P-C'"))
     End Sub
 
     ' The order's price button: of the sheets that apply to the vendor (those listing it or no one) the price of the largest
