@@ -76,17 +76,23 @@ Public Class OMTests
     End Sub
 
     ' The vendor's order T8OO-1 of 100 of the product due today and a receipt T8OF-1 of 40 of it at 90 with no VAT invoice yet, as
-    ' OO and OF save them; earlier invoices of the vendor removed.
+    ' OO and OF save them, with the accounts, payment term and tax an invoice asks for; earlier invoices of the vendor removed.
     Private Shared Sub Receipt()
+        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('T8D1', 'Phải trả thử', 3), ('T8V1', 'Thuế thử', 4)")
+        Exec("INSERT IGNORE INTO CL_tblPaymentList (PaymentID, PaymentName1) VALUES ('T8PT', 'Thanh toán thử')")
+        Exec("INSERT IGNORE INTO CL_tblVatList (VatID, VatName1, VatPer) VALUES ('T8V10', 'Thuế 10% thử', 10)")
+        Exec("UPDATE CL_tblObjectList SET IsEmployee = 1 WHERE ObjectID = '" & Vendor & "'")
         For Each t In {"OM_tblInvoiceItem", "OM_tblInvoice", "GA_tblEntry"}
             Exec("DELETE FROM " & t & " WHERE MRowID IN (SELECT e.MRowID FROM (SELECT MRowID FROM GA_tblEntry WHERE ObjectID = '" & Vendor & "') e)")
         Next
+        Exec("DELETE FROM OM_tblInvoiceItem WHERE RowID = 'T8OF1F'")
         Exec("DELETE FROM MM_tblProductF WHERE MRowID = 'T8OF1'")
         Exec("DELETE FROM MM_tblProduct WHERE MRowID = 'T8OF1'")
         Exec("INSERT INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, ObjectID, BranchID, TransID, iData, iApp) VALUES ('T8OF1', 'T8OF-1', CURDATE(), '" & Vendor & "', '" & JS_BranchID & "', 'OF', 1, 3)")
         Exec("INSERT INTO MM_tblProduct (MRowID, PaymentID, DebtAcctID, VatAcctID, IsNoneVat) VALUES ('T8OF1', 'T8PT', 'T8D1', 'T8V1', 1)")
         Exec("INSERT INTO MM_tblOrder (MRowID, OrderID, OrderDate, ObjectID, BranchID, TransID, Memo1, StageID) VALUES ('T8OO1', 'T8OO-1', CURDATE(), '" & Vendor & "', '" & JS_BranchID & "', 'OO', 'Thử', 'T8OS')")
         Exec("INSERT INTO MM_tblOrderF (RowID, MRowID, FItemID, UMID, QtyUM, QtyUM1, CostOM, AmtBefVat, DateTime2) VALUES ('T8OO1F', 'T8OO1', '" & Item & "', 'CAI', 100, 100, 90, 9000, CURDATE())")
+        JS_dtAcct = Nothing : JS_dtVat = Nothing
         Exec("INSERT INTO MM_tblProductF (RowID, MRowID, MOMRowID, FItemID, UMID, QtyUM, QtyUM1, CostOM, AmtBefVat) VALUES ('T8OF1F', 'T8OF1', 'T8OO1', '" & Item & "', 'CAI', 40, 40, 90, 3600)")
     End Sub
 
@@ -187,12 +193,7 @@ Public Class OMTests
     <Fact>
     Public Sub Invoice_TakesTheReceiptsLinesAndTheyComeBackOnReopen()
         Clear()
-        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('T8D1', 'Phải trả thử', 3), ('T8V1', 'Thuế thử', 4)")
-        Exec("INSERT IGNORE INTO CL_tblPaymentList (PaymentID, PaymentName1) VALUES ('T8PT', 'Thanh toán thử')")
-        Exec("INSERT IGNORE INTO CL_tblVatList (VatID, VatName1, VatPer) VALUES ('T8V10', 'Thuế 10% thử', 10)")
-        Exec("UPDATE CL_tblObjectList SET IsEmployee = 1 WHERE ObjectID = '" & Vendor & "'")
         Receipt()
-        JS_dtAcct = Nothing : JS_dtVat = Nothing
         Dim screen = Session.Open("OV")
         Session.Press(screen, "btnAdd")
         Session.Enter(screen, "txtDocumentID", "T8OV-1")
@@ -239,5 +240,27 @@ Public Class OMTests
         Dim rows = Session.Find(Of GridView)(screen, grid)
         Dim row = Enumerable.Range(0, rows.RowCount).Single(Function(i) CStr(rows.GetRowCellValue(i, key)) = value)
         Assert.Equal(expected, CDec(rows.GetRowCellValue(row, field)).ToString("0.##"))
+    End Sub
+
+    ' Once an invoice bills all of a receipt's lines, the next invoice's picker no longer lists the receipt.
+    <Fact>
+    Public Sub Invoice_PickerLeavesOutAReceiptAlreadyBilled()
+        Clear()
+        Receipt()
+        Dim screen = Session.Open("OV")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "slkObjectID", Vendor)
+        Dim picker = Session.Find(Of DevExpress.XtraEditors.ButtonEdit)(screen, "txtOFID")
+        Dim listed = Function()
+                         Dim ids As String() = Nothing
+                         OnDialog(Of Welvotro.OM.OM_frmInvoiceGOF)(Sub(f)
+                                                                       Dim g = Session.Find(Of GridView)(f, "dgvList")
+                                                                       ids = Enumerable.Range(0, g.RowCount).Select(Function(i) CStr(g.GetRowCellValue(i, "DocumentID"))).ToArray()
+                                                                   End Sub, Sub() picker.PerformClick(picker.Properties.Buttons(0)))
+                         Return ids
+                     End Function
+        Assert.Equal({"T8OF-1"}, listed())
+        Exec("INSERT INTO OM_tblInvoiceItem (RowID, MRowID, OFMRowID, OFID, FItemID, QtyUM) VALUES ('T8OF1F', 'T8OV1', 'T8OF1', 'T8OF-1', '" & Item & "', 40)")
+        Assert.Empty(listed())
     End Sub
 End Class

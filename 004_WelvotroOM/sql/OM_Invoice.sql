@@ -132,6 +132,7 @@ END //
 CREATE PROCEDURE OM_spInvoiceItem_Save(IN SessionID VARCHAR(20), IN RowID VARCHAR(20), IN CostOM DECIMAL(18,4), IN AmtBefVat DECIMAL(18,4),
     IN AmtOfVat DECIMAL(18,4), IN VatID VARCHAR(50), IN Remark1 VARCHAR(250), IN Remark2 VARCHAR(250), IN IsOT BOOLEAN)
 BEGIN
+    DELETE t FROM OM_tmpInvoiceItem t WHERE t.SessionID = SessionID AND t.RowID = RowID;
     INSERT INTO OM_tmpInvoiceItem (SessionID, RowID, MRowID, OFMRowID, OFID, OFDate, FItemID, FColorID, FSizeID, UMID, QtyUM, CostOM,
            AmtBefVat, VatID, AmtOfVat, IsOT, Remark1, Remark2)
     SELECT SessionID, s.RowID, s.MRowID, s.OFMRowID, s.OFID, s.OFDate, s.FItemID, s.FColorID, s.FSizeID, s.UMID, s.QtyUM, IFNULL(CostOM, 0),
@@ -141,9 +142,7 @@ BEGIN
             UNION ALL
             SELECT t.RowID, t.MRowID, t.OFMRowID, t.OFID, t.OFDate, t.FItemID, t.FColorID, t.FSizeID, t.UMID, t.QtyUM, t.IsOT
               FROM OM_tmpInvoiceItem t WHERE t.RowID = RowID AND t.SessionID <> SessionID) s
-     LIMIT 1
-    ON DUPLICATE KEY UPDATE CostOM = VALUES(CostOM), AmtBefVat = VALUES(AmtBefVat), VatID = VALUES(VatID), AmtOfVat = VALUES(AmtOfVat),
-           Remark1 = VALUES(Remark1), Remark2 = VALUES(Remark2);
+     LIMIT 1;
 END //
 
 -- The receipt lines an invoice may take: of the receipts (OF) and returns (OT) picked under SessionID (CZ_tblSelectedList), their
