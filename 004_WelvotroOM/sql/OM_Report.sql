@@ -1,4 +1,4 @@
--- Outsourcing reports (OM43 OM_rptProduct through MM_rptProduct, OM45 OM_rptCompareF, OM48 OM_rptCosting, OM49 OM_rptAnalysis,
+-- Outsourcing reports (OM43 OM_rptProduct through MM_rptProduct in 027_WelvotroMM/sql/MM_Report.sql, OM45 OM_rptCompareF, OM48 OM_rptCosting, OM49 OM_rptAnalysis,
 -- OM59 OM_rptAssessment), from the outsourcing orders (MM_tblOrder, OO), the products received (OF) and returned (OT) against them
 -- (GA_tblEntry with MM_tblProductF, MOMRowID the order) and the invoices billing those (OM_tblInvoiceItem). Each fills
 -- z<OutputName>_<table>1 (print) and 2 (pivot) and returns its rows for the grid when IsReturn.
@@ -59,28 +59,6 @@ BEGIN
             OR (ItemID = '<Listed>' AND q.FItemID IN (SELECT k.PrintID FROM OM_tmpPick k WHERE k.ListID = 'CLI')))
        AND (IFNULL(StageID, '') IN ('', '%') OR o.StageID = StageID);
     DROP TEMPORARY TABLE IF EXISTS OM_tmpPick;
-END //
-
--- Bảng kê sản phẩm gia công (iTrans 3): each line received or returned against an order, with what it was billed.
-CREATE PROCEDURE MM_rptProduct(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN SOID VARCHAR(50), IN MPID VARCHAR(50),
-    IN MOID VARCHAR(50), IN ObjectID VARCHAR(50), IN StageID VARCHAR(50), IN RItemID VARCHAR(50), IN FItemID VARCHAR(50), IN iTrans TINYINT,
-    IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN CreatorID VARCHAR(20), IN OutputName VARCHAR(100))
-BEGIN
-    CALL OM_spReport_Lines(SessionID, Date1, Date2, ObjectID, MOID, FItemID, StageID, 1);
-    SET @OM_tbl = CONCAT('`z', REPLACE(CONCAT(IFNULL(OutputName, ''), '_MM_tmpProduct'), '`', '``'), '`');
-    SET @OM_sql = CONCAT('DROP TABLE IF EXISTS ', @OM_tbl);
-    PREPARE OM_stmt FROM @OM_sql; EXECUTE OM_stmt; DEALLOCATE PREPARE OM_stmt;
-    SET @OM_sql = CONCAT('CREATE TABLE ', @OM_tbl, ' AS SELECT l.TransID, l.MRowID, l.DocumentID, l.DocumentDate, ',
-        'DATE_FORMAT(l.DocumentDate, ''%Y/%m'') AS PeriodID, l.BranchID, l.ObjectID, l.ObjectName1, l.MOID, l.StageID, l.FItemID, ',
-        'l.ItemName1, l.ItemGrpID, l.FColorID, l.FSizeID, l.UMID1, l.Qty AS QtyUM1, l.UMID, l.QtyUM, l.CostOM, l.AmtBefVat, l.AmtOfVat, ',
-        'l.AmtBefVat + l.AmtOfVat AS AmtAftVat, l.AmtInv FROM OM_tmpLine l WHERE l.TransID <> ''OO'' AND ? = 3 ',
-        'ORDER BY l.DocumentDate, l.DocumentID, l.RowID');
-    PREPARE OM_stmt FROM @OM_sql; EXECUTE OM_stmt USING iTrans; DEALLOCATE PREPARE OM_stmt;
-    IF IsReturn THEN
-        SET @OM_sql = CONCAT('SELECT p.* FROM ', @OM_tbl, ' p');
-        PREPARE OM_stmt FROM @OM_sql; EXECUTE OM_stmt; DEALLOCATE PREPARE OM_stmt;
-    END IF;
-    DROP TEMPORARY TABLE IF EXISTS OM_tmpLine;
 END //
 
 -- Đối chiếu gia công: each order line of the vendors with what was received and returned against it in the period and what is
