@@ -1,0 +1,266 @@
+Imports DevExpress.XtraGrid.Views.Grid
+
+' OM's outsourcing screens as the user drives them: the price sheet OP, its price taken by an order (OO) and set again on a
+' period's orders (OM91), the invoice OV billing a receipt's lines.
+<Collection("Program")>
+Public Class OMTests
+    Private Const Item = "T8OF", Vendor = "T8OV", Other = "T8OW"
+
+    Private Shared Sub Exec(sql As String)
+        With JS_SVR
+            .SqlCmdType = CommandType.Text
+            .SqlText = sql
+            .SqlParaClear()
+            .ExecNonTrans()
+        End With
+    End Sub
+
+    Private Shared Function Rows(sql As String) As String()
+        With JS_SVR
+            .SqlCmdType = CommandType.Text
+            .SqlText = sql
+            .SqlParaClear()
+            Return .ReturnDataTable().Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray()
+        End With
+    End Function
+
+    Private Shared Sub Invoke(target As Object, method As String, ParamArray args As Object())
+        target.GetType().GetMethod(method, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic).Invoke(target, args)
+    End Sub
+
+    ' Two vendors, a product made outside (iItem 7) in unit CAI, a stage and a store; the test sheets and orders cleared.
+    Private Shared Sub Clear()
+        Exec("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, IsVendor) VALUES ('" & Vendor & "', 'Nhà gia công thử', 1), ('" & Other & "', 'Nhà gia công khác', 1)")
+        Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1, UMID, UMID1, Factor, Factor1, iItem, StoreID) VALUES ('" & Item & "', 'Áo gia công thử', 'CAI', 'CAI', 1, 1, 7, 'T8OK')")
+        Exec("INSERT IGNORE INTO CL_tblStoreList (StoreID, StoreName1, iStore) VALUES ('T8OK', 'Kho gia công thử', 0)")
+        Exec("INSERT IGNORE INTO CL_tblPMStage (StageID, StageName1) VALUES ('T8OS', 'Công đoạn thử')")
+        Exec("INSERT IGNORE INTO CL_tblItemUM (UMID, UMName1) VALUES ('CAI', 'Cái')")
+        For Each t In {"OM_tblOutsidePriceItem", "OM_tblOutsidePriceObj"}
+            Exec("DELETE FROM " & t & " WHERE MRowID IN (SELECT MRowID FROM OM_tblOutsidePrice WHERE PriceID LIKE 'T8P%')")
+        Next
+        Exec("DELETE FROM OM_tblOutsidePrice WHERE PriceID LIKE 'T8P%'")
+        Exec("DELETE FROM MM_tblOrderF WHERE FItemID = '" & Item & "'")
+        Exec("DELETE FROM MM_tblOrder WHERE ObjectID = '" & Vendor & "'")
+        JS_dtObject = Nothing : JS_dtItem = Nothing : JS_dtStore = Nothing : JS_dtUnit = Nothing
+    End Sub
+
+    ' An approved sheet of today for the product: price a unit from each quantity, for the vendors listed (none: every vendor).
+    Private Shared Sub Sheet(id As String, vendors As String(), ParamArray tiers As Decimal())
+        Exec("INSERT INTO OM_tblOutsidePrice (MRowID, PriceID, ApplyID, Date1, Date2, Memo1, iApp) VALUES ('" & id & "', '" & id & "', 'M01', CURDATE(), CURDATE(), 'Thử', 3)")
+        For i = 0 To tiers.Length - 1 Step 2
+            Exec("INSERT INTO OM_tblOutsidePriceItem (MRowID, ItemID, UMID, QtyUM, UnitUM) VALUES ('" & id & "', '" & Item & "', 'CAI', " & tiers(i) & ", " & tiers(i + 1) & ")")
+        Next
+        For Each v In vendors
+            Exec("INSERT INTO OM_tblOutsidePriceObj (MRowID, ObjectID) VALUES ('" & id & "', '" & v & "')")
+        Next
+    End Sub
+
+    Private Shared Sub OnDialog(Of T As Form)(work As Action(Of T), open As Action)
+        Dim failed As Exception = Nothing
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   Dim f = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible)
+                                   If f Is Nothing Then Return
+                                   timer.Stop()
+                                   Try
+                                       work(f)
+                                   Catch ex As Exception
+                                       failed = ex
+                                   End Try
+                                   If f.Visible AndAlso f.Modal AndAlso f.DialogResult = DialogResult.None Then f.DialogResult = DialogResult.Cancel
+                               End Sub
+        timer.Start()
+        open()
+        timer.Dispose()
+        If failed IsNot Nothing Then Throw failed
+    End Sub
+
+    ' The vendor's order T8OO-1 of 100 of the product due today and a receipt T8OF-1 of 40 of it at 90 with no VAT invoice yet, as
+    ' OO and OF save them, with the accounts, payment term and tax an invoice asks for; earlier invoices of the vendor removed.
+    Private Shared Sub Receipt()
+        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('T8D1', 'Phải trả thử', 3), ('T8V1', 'Thuế thử', 4)")
+        Exec("INSERT IGNORE INTO CL_tblPaymentList (PaymentID, PaymentName1) VALUES ('T8PT', 'Thanh toán thử')")
+        Exec("INSERT IGNORE INTO CL_tblVatList (VatID, VatName1, VatPer) VALUES ('T8V10', 'Thuế 10% thử', 10)")
+        Exec("UPDATE CL_tblObjectList SET IsEmployee = 1 WHERE ObjectID = '" & Vendor & "'")
+        For Each t In {"OM_tblInvoiceItem", "OM_tblInvoice", "GA_tblEntry"}
+            Exec("DELETE FROM " & t & " WHERE MRowID IN (SELECT e.MRowID FROM (SELECT MRowID FROM GA_tblEntry WHERE ObjectID = '" & Vendor & "') e)")
+        Next
+        Exec("DELETE FROM OM_tblInvoiceItem WHERE RowID = 'T8OF1F'")
+        Exec("DELETE FROM MM_tblProductF WHERE MRowID = 'T8OF1'")
+        Exec("DELETE FROM MM_tblProduct WHERE MRowID = 'T8OF1'")
+        Exec("INSERT INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, ObjectID, BranchID, TransID, iData, iApp) VALUES ('T8OF1', 'T8OF-1', CURDATE(), '" & Vendor & "', '" & JS_BranchID & "', 'OF', 1, 3)")
+        Exec("INSERT INTO MM_tblProduct (MRowID, PaymentID, DebtAcctID, VatAcctID, IsNoneVat) VALUES ('T8OF1', 'T8PT', 'T8D1', 'T8V1', 1)")
+        Exec("INSERT INTO MM_tblOrder (MRowID, OrderID, OrderDate, ObjectID, BranchID, TransID, Memo1, StageID) VALUES ('T8OO1', 'T8OO-1', CURDATE(), '" & Vendor & "', '" & JS_BranchID & "', 'OO', 'Thử', 'T8OS')")
+        Exec("INSERT INTO MM_tblOrderF (RowID, MRowID, FItemID, UMID, QtyUM, QtyUM1, CostOM, AmtBefVat, DateTime2) VALUES ('T8OO1F', 'T8OO1', '" & Item & "', 'CAI', 100, 100, 90, 9000, CURDATE())")
+        JS_dtAcct = Nothing : JS_dtVat = Nothing
+        Exec("INSERT INTO MM_tblProductF (RowID, MRowID, MOMRowID, FItemID, UMID, QtyUM, QtyUM1, CostOM, AmtBefVat) VALUES ('T8OF1F', 'T8OF1', 'T8OO1', '" & Item & "', 'CAI', 40, 40, 90, 3600)")
+    End Sub
+
+    Private Shared Sub Save(screen As Form)
+        Using Session.Answer(DialogResult.Cancel)
+            Session.Press(screen, "btnSave")
+        End Using
+    End Sub
+
+    ' Shows the document page of the screen's row whose field is value, as a double-click on the list does.
+    Private Shared Sub Pick(screen As Form, field As String, value As String)
+        Dim list = Session.Find(Of GridView)(screen, "dgvList")
+        list.FocusedRowHandle = Enumerable.Range(0, list.RowCount).Single(Function(i) CStr(list.GetRowCellValue(i, field)) = value)
+        Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabList")
+        tabs.SelectedTabPage = Session.Find(Of DevExpress.XtraTab.XtraTabPage)(screen, "pageDoc")
+        Application.DoEvents()
+    End Sub
+
+    <Fact>
+    Public Sub OutsidePrice_SavesTheSheetWithItsItemsAndVendorsAndItComesBackOnReopen()
+        Clear()
+        Dim screen = Session.Open("OP")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "txtPriceID", "T8P-1")
+        Session.Enter(screen, "txtMemo1", "Bảng giá thử")
+        Dim items = Session.Find(Of GridView)(screen, "dgvItem")
+        Invoke(items, "OnClick", EventArgs.Empty)
+        items.SetRowCellValue(0, "ItemID", Item)
+        items.SetRowCellValue(0, "UMID", "CAI")
+        items.SetRowCellValue(0, "UnitUM", 90D)
+        Dim vendors = Session.Find(Of GridView)(screen, "dgvObj")
+        Invoke(vendors, "OnClick", EventArgs.Empty)
+        vendors.SetRowCellValue(0, "ObjectID", Vendor)
+        Save(screen)
+        Assert.Equal({Item & " " & Vendor}, Rows("SELECT CONCAT(i.ItemID, ' ', o.ObjectID) FROM OM_tblOutsidePrice p JOIN OM_tblOutsidePriceItem i ON i.MRowID = p.MRowID JOIN OM_tblOutsidePriceObj o ON o.MRowID = p.MRowID WHERE p.PriceID = 'T8P-1'"))
+        Dim reopened = Session.Open("OP")
+        Pick(reopened, "PriceID", "T8P-1")
+        items = Session.Find(Of GridView)(reopened, "dgvItem")
+        Assert.Equal(Item & " CAI 90", items.GetRowCellValue(0, "ItemID") & " " & items.GetRowCellValue(0, "UMID") & " " & CDec(items.GetRowCellValue(0, "UnitUM")).ToString("0.##"))
+        Assert.Equal(Vendor, CStr(Session.Find(Of GridView)(reopened, "dgvObj").GetRowCellValue(0, "ObjectID")))
+    End Sub
+
+    ' Ctrl+N on a sheet copies it into a new one with its items and vendors, saved under its own number.
+    <Fact>
+    Public Sub OutsidePrice_CopySavesANewSheetWithTheSameItemsAndVendors()
+        Clear()
+        Sheet("T8P-A", {Vendor}, 0D, 90D)
+        Dim screen = Session.Open("OP")
+        Pick(screen, "PriceID", "T8P-A")
+        Invoke(screen, "OnKeyDown", New KeyEventArgs(Keys.Control Or Keys.N))
+        Session.Enter(screen, "txtPriceID", "T8P-C")
+        Save(screen)
+        Assert.Equal({Item & " 90 " & Vendor}, Rows("SELECT CONCAT(i.ItemID, ' ', ROUND(i.UnitUM), ' ', o.ObjectID) FROM OM_tblOutsidePrice p JOIN OM_tblOutsidePriceItem i ON i.MRowID = p.MRowID JOIN OM_tblOutsidePriceObj o ON o.MRowID = p.MRowID WHERE p.PriceID = 'T8P-C'"))
+    End Sub
+
+    ' The order's price button: of the sheets that apply to the vendor (those listing it or no one) the price of the largest
+    ' quantity the line reaches; the sheet listing another vendor only is passed over.
+    <Fact>
+    Public Sub OrderPrice_TakesTheVendorsSheetPriceOfTheQuantityReached()
+        Clear()
+        Sheet("T8P-A", {}, 0D, 100D, 30D, 90D, 50D, 80D)
+        Sheet("T8P-B", {Other}, 0D, 40D)
+        Dim screen = Session.Open("OO")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "slkObjectID", Vendor)
+        Session.Enter(screen, "txtMemo1", "Gia công thử")
+        Session.Enter(screen, "cmbStageID", "T8OS")
+        Dim lines = Session.Find(Of GridView)(screen, "dgbItemF")
+        Invoke(lines, "OnClick", EventArgs.Empty)
+        lines.SetRowCellValue(0, "FItemID", Item)
+        lines.SetRowCellValue(0, "UMID", "CAI")
+        lines.SetRowCellValue(0, "QtyUM", 40D)
+        Invoke(Session.Find(Of Control)(screen, "btnPrice"), "OnClick", EventArgs.Empty)
+        lines = Session.Find(Of GridView)(screen, "dgbItemF")
+        Assert.Equal("90 3600", CDec(lines.GetRowCellValue(0, "CostOM")).ToString("0.##") & " " & CDec(lines.GetRowCellValue(0, "AmtBefVat")).ToString("0.##"))
+    End Sub
+
+    ' OM91 loads the vendor's open orders of the period with the sheets' price, marks the lines whose price changes and writes
+    ' their new price and amount into the orders.
+    <Fact>
+    Public Sub PriceReset_WritesTheSheetsPriceIntoTheVendorsOrders()
+        Clear()
+        Sheet("T8P-A", {Vendor}, 0D, 90D)
+        Exec("INSERT INTO MM_tblOrder (MRowID, OrderID, OrderDate, ObjectID, BranchID, TransID, Memo1) VALUES ('T8OO1', 'T8OO-1', CURDATE(), '" & Vendor & "', '" & JS_BranchID & "', 'OO', 'Thử')")
+        Exec("INSERT INTO MM_tblOrderF (RowID, MRowID, FItemID, UMID, QtyUM, QtyUM1, CostOM, AmtBefVat) VALUES ('T8OO1F', 'T8OO1', '" & Item & "', 'CAI', 40, 40, 10, 400)")
+        Dim screen = Session.Open("OM91")
+        Session.Enter(screen, "txtObjectID", Vendor)
+        Session.Enter(screen, "cmbTransID", "OO")
+        Session.Enter(screen, "cmbPeriodID", Today.ToString("yyyy/MM"))
+        Session.Press(screen, "btnAdd")
+        Session.Press(screen, "btnEdit")
+        Session.Press(screen, "btnSave")
+        Assert.Equal({"90 3600"}, Rows("SELECT CONCAT(FORMAT(CostOM, 0), ' ', ROUND(AmtBefVat)) FROM MM_tblOrderF WHERE RowID = 'T8OO1F'"))
+    End Sub
+
+    ' A receipt of 40 of the product from the vendor, priced 90 and with no VAT invoice yet (as OF saves it), is taken into a new
+    ' invoice through its picker (its receipts, then their lines), taxed and saved; the line comes back on reopen and is billed.
+    <Fact>
+    Public Sub Invoice_TakesTheReceiptsLinesAndTheyComeBackOnReopen()
+        Clear()
+        Receipt()
+        Dim screen = Session.Open("OV")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "txtDocumentID", "T8OV-1")
+        Session.Enter(screen, "slkObjectID", Vendor)
+        Session.Enter(screen, "txtMemo1", "Hóa đơn gia công thử")
+        Session.Enter(screen, "slkStaffID", Vendor)
+        Session.Enter(screen, "cmbPaymentID", "T8PT")
+        Session.Enter(screen, "cmbDebtAcctID", "T8D1")
+        Session.Enter(screen, "cmbVatAcctID", "T8V1")
+        Dim picker = Session.Find(Of DevExpress.XtraEditors.ButtonEdit)(screen, "txtOFID")
+        OnDialog(Of Welvotro.OM.OM_frmInvoiceGOF)(Sub(f)
+                                          Session.Find(Of GridView)(f, "dgvList").SelectRow(0)
+                                          Session.Press(f, "btnGrid")
+                                          Session.Find(Of GridView)(f, "dgvItem").SelectRow(0)
+                                          Session.Press(f, "btnPivot")
+                                      End Sub, Sub() picker.PerformClick(picker.Properties.Buttons(0)))
+        Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
+        lines.SetRowCellValue(0, "VatID", "T8V10")
+        Save(screen)
+        Assert.Equal({"T8OV-1 T8OF1F"}, Rows("SELECT CONCAT(e.DocumentID, ' ', i.RowID) FROM OM_tblInvoiceItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID"))
+        Dim reopened = Session.Open("OV")
+        Pick(reopened, "DocumentID", "T8OV-1")
+        lines = Session.Find(Of GridView)(reopened, "dgvItem")
+        Assert.Equal("T8OF-1 " & Item & " 40 90 T8V10 360", lines.GetRowCellValue(0, "OFID") & " " & lines.GetRowCellValue(0, "FItemID") & " " &
+                     CDec(lines.GetRowCellValue(0, "QtyUM")).ToString("0.##") & " " & CDec(lines.GetRowCellValue(0, "CostOM")).ToString("0.##") & " " &
+                     lines.GetRowCellValue(0, "VatID") & " " & CDec(lines.GetRowCellValue(0, "AmtOfVat")).ToString("0.##"))
+    End Sub
+
+    ' Each report run as a grid on today's documents: the receipt against the order, what is left to deliver, the order's cost, the
+    ' lines for the pivot and the vendor's progress.
+    <Theory>
+    <InlineData("OM43", "dgbGrid", "DocumentID", "T8OF-1", "QtyUM1", "40")>
+    <InlineData("OM45", "dgbGrid", "MOID", "T8OO-1", "QtyBal", "60")>
+    <InlineData("OM48", "dgbGrid", "DocumentID", "T8OO-1", "AmtBefVat", "3600")>
+    <InlineData("OM49", "dgbGrid", "DocumentID", "T8OF-1", "QtyOF", "40")>
+    <InlineData("OM59", "dgvGrid", "DocumentID", "T8OO-1", "ProgPer", "40")>
+    Public Sub Report_ShowsTheReceiptAgainstItsOrder(code As String, grid As String, key As String, value As String, field As String, expected As String)
+        Clear()
+        Receipt()
+        Dim screen = Session.Open(code)
+        Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date1 = Today
+        Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date2 = Today
+        Session.Press(screen, "btnGrid")
+        Dim rows = Session.Find(Of GridView)(screen, grid)
+        Dim row = Enumerable.Range(0, rows.RowCount).Single(Function(i) CStr(rows.GetRowCellValue(i, key)) = value)
+        Assert.Equal(expected, CDec(rows.GetRowCellValue(row, field)).ToString("0.##"))
+    End Sub
+
+    ' Once an invoice bills all of a receipt's lines, the next invoice's picker no longer lists the receipt.
+    <Fact>
+    Public Sub Invoice_PickerLeavesOutAReceiptAlreadyBilled()
+        Clear()
+        Receipt()
+        Dim screen = Session.Open("OV")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "slkObjectID", Vendor)
+        Dim picker = Session.Find(Of DevExpress.XtraEditors.ButtonEdit)(screen, "txtOFID")
+        Dim listed = Function()
+                         Dim ids As String() = Nothing
+                         OnDialog(Of Welvotro.OM.OM_frmInvoiceGOF)(Sub(f)
+                                                                       Dim g = Session.Find(Of GridView)(f, "dgvList")
+                                                                       ids = Enumerable.Range(0, g.RowCount).Select(Function(i) CStr(g.GetRowCellValue(i, "DocumentID"))).ToArray()
+                                                                   End Sub, Sub() picker.PerformClick(picker.Properties.Buttons(0)))
+                         Return ids
+                     End Function
+        Assert.Equal({"T8OF-1"}, listed())
+        Exec("INSERT INTO OM_tblInvoiceItem (RowID, MRowID, OFMRowID, OFID, FItemID, QtyUM) VALUES ('T8OF1F', 'T8OV1', 'T8OF1', 'T8OF-1', '" & Item & "', 40)")
+        Assert.Empty(listed())
+    End Sub
+End Class
