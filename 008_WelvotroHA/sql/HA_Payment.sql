@@ -133,3 +133,23 @@ BEGIN
 END //
 
 DELIMITER ;
+
+DELIMITER //
+
+-- The lines staged under SessionID with the amount of the period's salary results: net pay (SysID HAZ2) or the
+-- allowances (HAZ3); an employee with no result gets 0. The staged copy is dropped: the save stages the lines again.
+CREATE PROCEDURE HA_spPaymentDetail_Set(IN SessionID VARCHAR(20), IN PeriodID VARCHAR(10), IN SysID VARCHAR(20))
+BEGIN
+    SELECT d.EmpRowID, IFNULL(e.EmpID, '') AS EmpID, IFNULL(e.EmpName, '') AS EmpName,
+           IFNULL(IF(SysID = 'HAZ3', s.Allowance, s.RemainAmt), 0) AS PayAmt, d.BankFee, d.BankObjID,
+           IFNULL(o.ObjectName1, '') AS BankObjName, '' AS BankNo, d.Remark
+      FROM HA_tblPaymentDetail d
+      LEFT JOIN HR_tblEmpList e ON e.EmpRowID = d.EmpRowID
+      LEFT JOIN CL_tblObjectList o ON o.ObjectID = d.BankObjID
+      LEFT JOIN HS_tblSalary s ON s.EmpRowID = d.EmpRowID AND s.PeriodID = PeriodID
+     WHERE d.MRowID = '' AND d.SessionID = IFNULL(SessionID, '')
+     ORDER BY d.RowID;
+    DELETE d FROM HA_tblPaymentDetail d WHERE d.MRowID = '' AND d.SessionID = IFNULL(SessionID, '');
+END //
+
+DELIMITER ;
