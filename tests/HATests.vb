@@ -1,0 +1,127 @@
+Imports DevExpress.XtraGrid.Views.Grid
+
+' HA's payroll screens: the shift list on HT's shifts (HAS), the salary payment batches (HAP) filled from the branch's
+' employees and the period's salary results, and the leavers' report (HA77) on those batches.
+' Employees, their jobs and the salary results are put in as rows.
+<Collection("Program")>
+Public Class HATests
+    Private Shared Sub Exec(sql As String)
+        With JS_SVR
+            .SqlCmdType = CommandType.Text
+            .SqlText = sql
+            .SqlParaClear()
+            .ExecNonTrans()
+        End With
+    End Sub
+
+    Private Shared Function Scalar(sql As String) As Object
+        With JS_SVR
+            .SqlCmdType = CommandType.Text
+            .SqlText = sql
+            .SqlParaClear()
+            Return .ReturnDataTable().Rows(0)(0)
+        End With
+    End Function
+
+    ' Two employees of branch CN01 with results in the current period (net 5,000,000 and 7,000,000; allowances 300,000
+    ' and none), a third with no result, and the bank; no batches.
+    Private Shared Sub Staff()
+        Exec("DELETE FROM HA_tblPaymentDetail") : Exec("DELETE FROM HA_tblPayment")
+        Exec("DELETE FROM HR_tblEmpJob WHERE EmpRowID LIKE 'HAT%'") : Exec("DELETE FROM HR_tblEmpQuit WHERE EmpRowID LIKE 'HAT%'")
+        Exec("DELETE FROM HR_tblEmpList WHERE EmpRowID LIKE 'HAT%'") : Exec("DELETE FROM HS_tblSalary WHERE EmpRowID LIKE 'HAT%'")
+        Exec("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, IsBank) VALUES ('HATB', 'Ngân hàng thử', 1)")
+        For Each e In {"1", "2", "3"}
+            Exec("INSERT INTO HR_tblEmpList (EmpRowID, EmpID, EmpName, EnterDate) VALUES ('HAT" & e & "', 'HAT" & e & "', 'Nhân viên " & e & "', '2025-01-01')")
+            Exec("INSERT INTO HR_tblEmpJob (RowID, EmpRowID, BranchID, Date1) VALUES ('HAT" & e & "', 'HAT" & e & "', 'CN01', '2025-01-01')")
+        Next
+        Exec("INSERT INTO HS_tblSalary (PeriodID, EmpRowID, Allowance, RemainAmt) VALUES ('" & JS_PeriodID & "', 'HAT1', 300000, 5000000), ('" &
+             JS_PeriodID & "', 'HAT2', 0, 7000000)")
+    End Sub
+
+    Private Shared Sub Tools(screen As Form)
+        Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabDetail")
+        tabs.GetType().GetMethod("RaiseHeaderButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(tabs, {tabs.CustomHeaderButtons(0)})
+    End Sub
+
+    ' A new batch of branch CN01 with the branch's employees (Lấy nhân viên), their amounts set from the results (Tính số tiền).
+    Private Shared Function NewBatch(isAllowance As Boolean) As Form
+        Dim screen = Session.Open("HAP")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "cmbBranchID", "CN01")
+        Session.Enter(screen, "cmbBankObjID", "HATB")
+        Session.Enter(screen, "txtMemo1", "Lương thử")
+        Tools(screen)
+        Session.Press(screen, "btnGet")
+        Session.Enter(screen, "chkIsAllowance", isAllowance)
+        Tools(screen)
+        Session.Press(screen, "btnSet")
+        Return screen
+    End Function
+
+    Private Shared Function Amounts(grid As GridView) As String
+        Return String.Join(" ", Enumerable.Range(0, grid.RowCount).Select(Function(i) grid.GetRowCellValue(i, "EmpID") & "=" & CDec(grid.GetRowCellValue(i, "PayAmt")).ToString("0")))
+    End Function
+
+    ' HAS: a shift entered in HT's list shows; its audit code and hours are edited and saved, and come back on reopening,
+    ' the hours written to HT's shift.
+    <Fact>
+    Public Sub ShiftList_SavesTheAuditCodeAndHoursOfHTsShift()
+        Exec("DELETE FROM HA_tblShiftList") : Exec("DELETE FROM HT_tblShiftList")
+        Exec("INSERT INTO HT_tblShiftList (ShiftID, ShiftName1, ShiftHour, Time1, Time2, Time3, Time4) VALUES ('HATS', 'Ca thử', 8, '2026-01-01 07:00', '2026-01-01 16:00', '2026-01-01 11:00', '2026-01-01 12:00')")
+        Dim screen = Session.Open("HAS")
+        Assert.Equal("Ca thử", Session.Find(Of GridView)(screen, "dgvList").GetRowCellValue(0, "ShiftName1"))
+        Session.Press(screen, "btnEdit")
+        Session.Enter(screen, "txtAuditID", "A7")
+        Session.Enter(screen, "nudShiftHour", 7.5D)
+        Session.Press(screen, "btnSave")
+        Dim reopened = Session.Open("HAS")
+        Assert.Equal("A7", Session.Find(Of Control)(reopened, "txtAuditID").Text)
+        Assert.Equal(7.5D, CDec(Scalar("SELECT ShiftHour FROM HT_tblShiftList WHERE ShiftID = 'HATS'")))
+    End Sub
+
+    ' HAP: the branch's employees come in, each gets the period's net pay (none: 0), and the saved batch comes back on
+    ' reopening with its lines and total, and prints.
+    <Fact>
+    Public Sub Payment_TakesNetPayOfTheBranchsEmployeesSavesReopensAndPrints()
+        Staff()
+        Dim screen = NewBatch(False)
+        Assert.Equal("HAT1=5000000 HAT2=7000000 HAT3=0", Amounts(Session.Find(Of GridView)(screen, "dgvDetail")))
+        Using Session.Answer(DialogResult.Cancel)
+            Session.Press(screen, "btnSave")
+        End Using
+        Dim reopened = Session.Open("HAP")
+        Dim list = Session.Find(Of GridView)(reopened, "dgvList")
+        Assert.Equal(1, list.RowCount)
+        Assert.Equal("HAZ2 3 12000000", list.GetRowCellValue(0, "SysID") & " " & list.GetRowCellValue(0, "EmpCount") & " " & CDec(list.GetRowCellValue(0, "PayAmt")).ToString("0"))
+        Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(reopened, "tabList")
+        tabs.SelectedTabPage = Session.Find(Of DevExpress.XtraTab.XtraTabPage)(reopened, "pageDoc")
+        Application.DoEvents()
+        Assert.Equal("HAT1=5000000 HAT2=7000000 HAT3=0", Amounts(Session.Find(Of GridView)(reopened, "dgvDetail")))
+        Session.Press(reopened, "btnPrint")
+        Assert.Equal(3L, CLng(Scalar("SELECT COUNT(*) FROM `z" & JS_OutputName & "_HA_prtPayment` WHERE BankID = 'HATB'")))
+    End Sub
+
+    ' HAP with the allowance box ticked: the amounts are the allowances (HAZ3), and the lines staged for the calculation
+    ' don't stay behind unsaved.
+    <Fact>
+    Public Sub Payment_TakesTheAllowancesWhenTicked()
+        Staff()
+        Dim screen = NewBatch(True)
+        Assert.Equal("HAT1=300000 HAT2=0 HAT3=0", Amounts(Session.Find(Of GridView)(screen, "dgvDetail")))
+        Assert.Equal(0L, CLng(Scalar("SELECT COUNT(*) FROM HA_tblPaymentDetail")))
+    End Sub
+
+    ' HA77: an employee who quit in the period is listed with what the period's batches paid him; one still working isn't.
+    <Fact>
+    Public Sub LeaversReport_ListsWhoQuitWithWhatWasPaid()
+        Staff()
+        Exec("INSERT INTO HA_tblPayment (MRowID, BranchID, PeriodID) VALUES ('HATP', 'CN01', '" & JS_PeriodID & "')")
+        Exec("INSERT INTO HA_tblPaymentDetail (MRowID, EmpRowID, PayAmt, BankFee) VALUES ('HATP', 'HAT1', 4000000, 11000), ('HATP', 'HAT2', 6000000, 0)")
+        Exec("INSERT INTO HR_tblEmpQuit (RowID, EmpRowID, QuitID, Date1) SELECT 'HAT1', 'HAT1', 'Q1', p.Date1 + INTERVAL 9 DAY FROM AD_tblPeriodList p WHERE p.PeriodID = '" & JS_PeriodID & "'")
+        Dim screen = Session.Open("HA77")
+        Session.Press(screen, "btnGrid")
+        Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
+        Assert.Equal(1, grid.RowCount)
+        Assert.Equal("HAT1 4000000 11000", grid.GetRowCellValue(0, "EmpID") & " " & CDec(grid.GetRowCellValue(0, "PayAmt")).ToString("0") & " " & CDec(grid.GetRowCellValue(0, "BankFee")).ToString("0"))
+    End Sub
+End Class
