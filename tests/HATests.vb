@@ -124,4 +124,14 @@ Public Class HATests
         Assert.Equal(1, grid.RowCount)
         Assert.Equal("HAT1 4000000 11000", grid.GetRowCellValue(0, "EmpID") & " " & CDec(grid.GetRowCellValue(0, "PayAmt")).ToString("0") & " " & CDec(grid.GetRowCellValue(0, "BankFee")).ToString("0"))
     End Sub
+
+    ' HA71: the period's salary results, one row an employee with a result, net pay as calculated.
+    <Fact>
+    Public Sub MonthlySummary_ShowsThePeriodsResults()
+        Staff()
+        Dim screen = Session.Open("HA71")
+        Session.Press(screen, "btnGrid")
+        Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
+        Assert.Equal("HAT1=5000000 HAT2=7000000", String.Join(" ", Enumerable.Range(0, grid.RowCount).Select(Function(i) grid.GetRowCellValue(i, "EmpID") & "=" & CDec(grid.GetRowCellValue(i, "RemainAmt")).ToString("0"))))
+    End Sub
 End Class

@@ -4,8 +4,17 @@
 CREATE TABLE HS_tblSalary (
     PeriodID    VARCHAR(10)   NOT NULL,
     EmpRowID    VARCHAR(20)   NOT NULL,
+    WorkDayO    DECIMAL(18,2) NOT NULL DEFAULT 0,
+    WorkDayB    DECIMAL(18,2) NOT NULL DEFAULT 0,
+    OffDay2     DECIMAL(18,2) NOT NULL DEFAULT 0,
+    SalaryAmt1  DECIMAL(18,2) NOT NULL DEFAULT 0,
+    SalaryAmt2  DECIMAL(18,2) NOT NULL DEFAULT 0,
     SalaryAmt   DECIMAL(18,2) NOT NULL DEFAULT 0,
     Allowance   DECIMAL(18,2) NOT NULL DEFAULT 0,
+    BonusAmt    DECIMAL(18,2) NOT NULL DEFAULT 0,
+    IncomeAmt1  DECIMAL(18,2) NOT NULL DEFAULT 0,
+    IncomeAmt2  DECIMAL(18,2) NOT NULL DEFAULT 0,
+    UnionAmt    DECIMAL(18,2) NOT NULL DEFAULT 0,
     InsurAmt    DECIMAL(18,2) NOT NULL DEFAULT 0,
     AmountPIT   DECIMAL(18,2) NOT NULL DEFAULT 0,
     AdvanceAmt  DECIMAL(18,2) NOT NULL DEFAULT 0,
@@ -13,3 +22,28 @@ CREATE TABLE HS_tblSalary (
     CreatedDate DATETIME      NOT NULL DEFAULT CURRENT_TIMESTAMP,
     PRIMARY KEY (PeriodID, EmpRowID)
 );
+
+DELIMITER //
+
+-- HA71/HS's monthly summary: each employee's results of the period with his department as at its end, written as
+-- z<OutputName>_HS_tmpSalarySumM2 for the pivot.
+CREATE PROCEDURE HS_rptSalarySumM(IN SessionID VARCHAR(20), IN PeriodID VARCHAR(10), IN DepartID VARCHAR(50), IN EmpID VARCHAR(20),
+    IN IsAudit BOOLEAN, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN UserID VARCHAR(20), IN OutputName VARCHAR(100))
+BEGIN
+    DECLARE vDate2 DATE DEFAULT CURDATE();
+    SELECT p.Date2 INTO vDate2 FROM AD_tblPeriodList p WHERE p.PeriodID = PeriodID;
+    CALL HR_spEmpList_OnDate(vDate2);
+    DROP TEMPORARY TABLE IF EXISTS HR_tmpOut;
+    CREATE TEMPORARY TABLE HR_tmpOut AS
+    SELECT e.BranchID3 AS BranchID, e.DepartID3 AS DepartID, e.DepartName, e.EmpID, e.EmpName, e.JobTitleName1, s.PeriodID,
+           s.WorkDayO, s.WorkDayB, s.OffDay2, s.SalaryAmt1, s.SalaryAmt2, s.SalaryAmt, s.Allowance, s.BonusAmt, s.IncomeAmt1, s.IncomeAmt2,
+           s.InsurAmt, s.UnionAmt, s.AmountPIT, s.AdvanceAmt, s.RemainAmt
+      FROM HS_tblSalary s
+      JOIN HR_tmpEmp e ON e.EmpRowID = s.EmpRowID
+     WHERE s.PeriodID = PeriodID AND e.DepartID3 LIKE HR_fnLike(DepartID) AND e.EmpID LIKE HR_fnLike(EmpID)
+     ORDER BY e.DepartID3, e.EmpID;
+    DROP TEMPORARY TABLE IF EXISTS HR_tmpEmp;
+    CALL HR_spOutput(OutputName, 'HS_tmpSalarySumM2', IsReturn);
+END //
+
+DELIMITER ;
