@@ -24,7 +24,7 @@ Public Class HATests
     End Function
 
     ' Two employees of branch CN01 with results in the current period (net 5,000,000 and 7,000,000; allowances 300,000
-    ' and none), a third with no result, and the bank; no batches.
+    ' and none; tax 120,000 and none), a third with no result, and the bank; no batches.
     Private Shared Sub Staff()
         Exec("DELETE FROM HA_tblPaymentDetail") : Exec("DELETE FROM HA_tblPayment")
         Exec("DELETE FROM HR_tblEmpJob WHERE EmpRowID LIKE 'HAT%'") : Exec("DELETE FROM HR_tblEmpQuit WHERE EmpRowID LIKE 'HAT%'")
@@ -34,8 +34,8 @@ Public Class HATests
             Exec("INSERT INTO HR_tblEmpList (EmpRowID, EmpID, EmpName, EnterDate) VALUES ('HAT" & e & "', 'HAT" & e & "', 'Nhân viên " & e & "', '2025-01-01')")
             Exec("INSERT INTO HR_tblEmpJob (RowID, EmpRowID, BranchID, Date1) VALUES ('HAT" & e & "', 'HAT" & e & "', 'CN01', '2025-01-01')")
         Next
-        Exec("INSERT INTO HS_tblSalary (PeriodID, EmpRowID, Allowance, RemainAmt) VALUES ('" & JS_PeriodID & "', 'HAT1', 300000, 5000000), ('" &
-             JS_PeriodID & "', 'HAT2', 0, 7000000)")
+        Exec("INSERT INTO HS_tblSalary (PeriodID, EmpRowID, Allowance, AmountPIT, RemainAmt) VALUES ('" & JS_PeriodID & "', 'HAT1', 300000, 120000, 5000000), ('" &
+             JS_PeriodID & "', 'HAT2', 0, 0, 7000000)")
     End Sub
 
     Private Shared Sub Tools(screen As Form)
@@ -125,13 +125,17 @@ Public Class HATests
         Assert.Equal("HAT1 4000000 11000", grid.GetRowCellValue(0, "EmpID") & " " & CDec(grid.GetRowCellValue(0, "PayAmt")).ToString("0") & " " & CDec(grid.GetRowCellValue(0, "BankFee")).ToString("0"))
     End Sub
 
-    ' HA71: the period's salary results, one row an employee with a result, net pay as calculated.
-    <Fact>
-    Public Sub MonthlySummary_ShowsThePeriodsResults()
+    ' The reports on the period's salary results: the monthly summary (HA71), one row an employee with a result, and the tax
+    ' sheet (HA65), only who had tax withheld.
+    <Theory>
+    <InlineData("HA71", "RemainAmt", "HAT1=5000000 HAT2=7000000")>
+    <InlineData("HA65", "AmountPIT", "HAT1=120000")>
+    Public Sub SalaryReports_ShowThePeriodsResults(code As String, column As String, expected As String)
         Staff()
-        Dim screen = Session.Open("HA71")
+        Dim screen = Session.Open(code)
         Session.Press(screen, "btnGrid")
         Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
-        Assert.Equal("HAT1=5000000 HAT2=7000000", String.Join(" ", Enumerable.Range(0, grid.RowCount).Select(Function(i) grid.GetRowCellValue(i, "EmpID") & "=" & CDec(grid.GetRowCellValue(i, "RemainAmt")).ToString("0"))))
+        Dim rows = Enumerable.Range(0, grid.RowCount).Where(Function(i) CStr(grid.GetRowCellValue(i, "EmpID")).StartsWith("HAT"))
+        Assert.Equal(expected, String.Join(" ", rows.Select(Function(i) grid.GetRowCellValue(i, "EmpID") & "=" & CDec(grid.GetRowCellValue(i, column)).ToString("0"))))
     End Sub
 End Class

@@ -51,3 +51,25 @@ BEGIN
 END //
 
 DELIMITER ;
+
+DELIMITER //
+
+-- HA65: the income tax withheld from each employee's pay in the period, with the taxable income, from the salary results.
+CREATE PROCEDURE HA_rptPitSheet(IN SessionID VARCHAR(20), IN PeriodID VARCHAR(10), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(50),
+    IN EmpID VARCHAR(20), IN iReport TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN UserID VARCHAR(20), IN OutputName VARCHAR(100))
+BEGIN
+    CALL HR_spEmpList_OnDate(Date2);
+    DROP TEMPORARY TABLE IF EXISTS HR_tmpOut;
+    CREATE TEMPORARY TABLE HR_tmpOut AS
+    SELECT e.BranchID3 AS BranchID, e.DepartID3 AS DepartID, e.DepartName, e.EmpID, e.EmpName, e.TaxCode, s.PeriodID,
+           s.IncomeAmt1, s.IncomeAmt2, s.InsurAmt, s.AmountPIT, s.RemainAmt
+      FROM HS_tblSalary s
+      JOIN HR_tmpEmp e ON e.EmpRowID = s.EmpRowID
+     WHERE s.PeriodID = PeriodID AND s.AmountPIT <> 0
+       AND e.DepartID3 LIKE HR_fnLike(DepartID) AND e.EmpID LIKE HR_fnLike(EmpID)
+     ORDER BY e.DepartID3, e.EmpID;
+    DROP TEMPORARY TABLE IF EXISTS HR_tmpEmp;
+    CALL HR_spOutput(OutputName, 'HA_rptPitSheet', IsReturn);
+END //
+
+DELIMITER ;

@@ -47,3 +47,31 @@ BEGIN
 END //
 
 DELIMITER ;
+
+DELIMITER //
+
+-- HA72/HS's yearly summary: each employee's results summed over the periods from PeriodID1 to PeriodID2, written as
+-- z<OutputName>_HS_tmpSalarySumY2 for the pivot.
+CREATE PROCEDURE HS_rptSalarySumY(IN SessionID VARCHAR(20), IN PeriodID1 VARCHAR(10), IN PeriodID2 VARCHAR(10), IN DepartID VARCHAR(50), IN EmpID VARCHAR(20),
+    IN IsAudit BOOLEAN, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN UserID VARCHAR(20), IN OutputName VARCHAR(100))
+BEGIN
+    DECLARE vDate2 DATE DEFAULT CURDATE();
+    SELECT p.Date2 INTO vDate2 FROM AD_tblPeriodList p WHERE p.PeriodID = PeriodID2;
+    CALL HR_spEmpList_OnDate(vDate2);
+    DROP TEMPORARY TABLE IF EXISTS HR_tmpOut;
+    CREATE TEMPORARY TABLE HR_tmpOut AS
+    SELECT e.BranchID3 AS BranchID, e.DepartID3 AS DepartID, e.DepartName, e.EmpID, e.EmpName, e.JobTitleName1,
+           SUM(s.WorkDayO) AS WorkDayO, SUM(s.WorkDayB) AS WorkDayB, SUM(s.OffDay2) AS OffDay, SUM(s.SalaryAmt1) AS SalaryAmt1,
+           SUM(s.SalaryAmt2) AS SalaryAmt2, SUM(s.SalaryAmt) AS SalaryAmt, SUM(s.Allowance) AS Allowance, SUM(s.BonusAmt) AS BonusAmt,
+           SUM(s.IncomeAmt1) AS IncomeAmt1, SUM(s.IncomeAmt2) AS IncomeAmt2, SUM(s.InsurAmt) AS InsurAmt, SUM(s.UnionAmt) AS UnionAmt,
+           SUM(s.AmountPIT) AS AmountPIT, SUM(s.AdvanceAmt) AS AdvanceAmt, SUM(s.RemainAmt) AS RemainAmt
+      FROM HS_tblSalary s
+      JOIN HR_tmpEmp e ON e.EmpRowID = s.EmpRowID
+     WHERE s.PeriodID BETWEEN PeriodID1 AND PeriodID2 AND e.DepartID3 LIKE HR_fnLike(DepartID) AND e.EmpID LIKE HR_fnLike(EmpID)
+     GROUP BY e.BranchID3, e.DepartID3, e.DepartName, e.EmpID, e.EmpName, e.JobTitleName1
+     ORDER BY e.DepartID3, e.EmpID;
+    DROP TEMPORARY TABLE IF EXISTS HR_tmpEmp;
+    CALL HR_spOutput(OutputName, 'HS_tmpSalarySumY2', IsReturn);
+END //
+
+DELIMITER ;
