@@ -28,7 +28,7 @@ Public Class HATests
     Private Shared Sub Staff()
         Exec("DELETE FROM HA_tblPaymentDetail") : Exec("DELETE FROM HA_tblPayment")
         Exec("DELETE FROM HR_tblEmpJob WHERE EmpRowID LIKE 'HAT%'") : Exec("DELETE FROM HR_tblEmpQuit WHERE EmpRowID LIKE 'HAT%'")
-        Exec("DELETE FROM HR_tblEmpList WHERE EmpRowID LIKE 'HAT%'") : Exec("DELETE FROM HS_tblSalary WHERE EmpRowID LIKE 'HAT%'")
+        Exec("DELETE FROM HR_tblEmpBank WHERE EmpRowID LIKE 'HAT%'") : Exec("DELETE FROM HR_tblEmpList WHERE EmpRowID LIKE 'HAT%'") : Exec("DELETE FROM HS_tblSalary WHERE EmpRowID LIKE 'HAT%'")
         Exec("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, IsBank) VALUES ('HATB', 'Ngân hàng thử', 1)")
         For Each e In {"1", "2", "3"}
             Exec("INSERT INTO HR_tblEmpList (EmpRowID, EmpID, EmpName, EnterDate) VALUES ('HAT" & e & "', 'HAT" & e & "', 'Nhân viên " & e & "', '2025-01-01')")
@@ -126,12 +126,15 @@ Public Class HATests
     End Sub
 
     ' The reports on the period's salary results: the monthly summary (HA71), one row an employee with a result, and the tax
-    ' sheet (HA65), only who had tax withheld.
+    ' sheet (HA65), only who had tax withheld; the transfer list (HA73) pays who has a bank account, the cash list (HA74) the others.
     <Theory>
     <InlineData("HA71", "RemainAmt", "HAT1=5000000 HAT2=7000000")>
     <InlineData("HA65", "AmountPIT", "HAT1=120000")>
+    <InlineData("HA73", "RemainAmt", "HAT1=5000000")>
+    <InlineData("HA74", "RemainAmt", "HAT2=7000000")>
     Public Sub SalaryReports_ShowThePeriodsResults(code As String, column As String, expected As String)
         Staff()
+        Exec("INSERT INTO HR_tblEmpBank (RowID, EmpRowID, BankObjID, AcctNo, Date1) VALUES ('HAT1', 'HAT1', 'HATB', '0011', '2025-01-01')")
         Dim screen = Session.Open(code)
         Session.Press(screen, "btnGrid")
         Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")

@@ -75,3 +75,34 @@ BEGIN
 END //
 
 DELIMITER ;
+
+DELIMITER //
+
+-- HA73/HA74 (HS's payment lists): each employee's net pay of the period, iFilter 1 those paid by transfer (an account in force
+-- at the period's end, at the bank BankObjID when one is named), 2 those paid in cash (no account); written as
+-- z<OutputName>_HS_tmpPayment2 for the pivot.
+CREATE PROCEDURE HS_rptPayment(IN SessionID VARCHAR(20), IN PeriodID VARCHAR(10), IN BankObjID VARCHAR(50), IN DepartID VARCHAR(50), IN EmpID VARCHAR(20),
+    IN iReport TINYINT, IN iFilter TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN UserID VARCHAR(20), IN OutputName VARCHAR(100))
+BEGIN
+    DECLARE vDate2 DATE DEFAULT CURDATE();
+    SELECT p.Date2 INTO vDate2 FROM AD_tblPeriodList p WHERE p.PeriodID = PeriodID;
+    CALL HR_spEmpList_OnDate(vDate2);
+    DROP TEMPORARY TABLE IF EXISTS HR_tmpOut;
+    CREATE TEMPORARY TABLE HR_tmpOut AS
+    SELECT e.BranchID3 AS BranchID, e.DepartID3 AS DepartID, e.DepartName, e.EmpID, e.EmpName, IFNULL(x.SexName1, '') AS SexName1, e.JobTitleName1,
+           s.PeriodID, s.RemainAmt, IFNULL(b.BankObjID, '') AS BankObjID, IFNULL(o.ObjectName1, '') AS ObjectName1, IFNULL(b.AcctNo, '') AS BankNo,
+           IFNULL(b.Owner, '') AS OwnerName, IFNULL(o.ObjectName1, '') AS BankName, IFNULL(o.Address1, '') AS BankAddress, '' AS BankBranch
+      FROM HS_tblSalary s
+      JOIN HR_tmpEmp e ON e.EmpRowID = s.EmpRowID
+      LEFT JOIN CL_tblSexList x ON x.SexID = e.SexID
+      LEFT JOIN HR_tblEmpBank b ON b.RowID = (SELECT b2.RowID FROM HR_tblEmpBank b2 WHERE b2.EmpRowID = e.EmpRowID AND b2.Date1 <= vDate2
+                                                AND IFNULL(b2.Date2, vDate2) >= vDate2 ORDER BY b2.Date1 DESC LIMIT 1)
+      LEFT JOIN CL_tblObjectList o ON o.ObjectID = b.BankObjID
+     WHERE s.PeriodID = PeriodID AND e.DepartID3 LIKE HR_fnLike(DepartID) AND e.EmpID LIKE HR_fnLike(EmpID)
+       AND IF(iFilter = 2, b.RowID IS NULL, b.RowID IS NOT NULL AND b.BankObjID LIKE HR_fnLike(BankObjID))
+     ORDER BY e.DepartID3, e.EmpID;
+    DROP TEMPORARY TABLE IF EXISTS HR_tmpEmp;
+    CALL HR_spOutput(OutputName, 'HS_tmpPayment2', IsReturn);
+END //
+
+DELIMITER ;
