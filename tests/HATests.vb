@@ -126,14 +126,19 @@ Public Class HATests
     End Sub
 
     ' The reports on the period's salary results: the monthly summary (HA71), one row an employee with a result, and the tax
-    ' sheet (HA65), only who had tax withheld; the transfer list (HA73) pays who has a bank account, the cash list (HA74) the others.
+    ' sheet (HA65), only who had tax withheld; the transfer list (HA73) pays who has a bank account, the cash list (HA74) the others;
+    ' the changes (HA76) set each one's batches of the period against those of the period before.
     <Theory>
     <InlineData("HA71", "RemainAmt", "HAT1=5000000 HAT2=7000000")>
     <InlineData("HA65", "AmountPIT", "HAT1=120000")>
     <InlineData("HA73", "RemainAmt", "HAT1=5000000")>
     <InlineData("HA74", "RemainAmt", "HAT2=7000000")>
+    <InlineData("HA76", "DiffAmt", "HAT1=1000000 HAT2=7000000")>
     Public Sub SalaryReports_ShowThePeriodsResults(code As String, column As String, expected As String)
         Staff()
+        Exec("INSERT INTO HA_tblPayment (MRowID, BranchID, PeriodID) SELECT 'HATQ', 'CN01', MAX(p.PeriodID) FROM AD_tblPeriodList p WHERE p.PeriodID < '" & JS_PeriodID & "'")
+        Exec("INSERT INTO HA_tblPayment (MRowID, BranchID, PeriodID) VALUES ('HATP', 'CN01', '" & JS_PeriodID & "')")
+        Exec("INSERT INTO HA_tblPaymentDetail (MRowID, EmpRowID, PayAmt) VALUES ('HATQ', 'HAT1', 4000000), ('HATP', 'HAT1', 5000000), ('HATP', 'HAT2', 7000000)")
         Exec("INSERT INTO HR_tblEmpBank (RowID, EmpRowID, BankObjID, AcctNo, Date1) VALUES ('HAT1', 'HAT1', 'HATB', '0011', '2025-01-01')")
         Dim screen = Session.Open(code)
         Session.Press(screen, "btnGrid")
