@@ -38,6 +38,34 @@ Public Class HATests
              JS_PeriodID & "', 'HAT2', 0, 0, 7000000)")
     End Sub
 
+    ' Two approved allowance kinds of the branch with the period's entries: HATA 200,000 to HAT1 and 150,000 to HAT3, HATK 999 to HAT1.
+    Private Shared Sub Allowances()
+        Exec("DELETE FROM HS_tblAllowanceDetail") : Exec("DELETE FROM HS_tblAllowance") : Exec("DELETE FROM HR_tblAllowance WHERE AllowanceID LIKE 'HAT%'")
+        Exec("INSERT INTO HR_tblAllowance (AllowanceID, AllowanceName1, BranchID, CalcID) VALUES ('HATA', 'Phụ cấp thử', 'CN01', 'C01'), ('HATK', 'Biệt lệ thử', 'CN01', 'C01')")
+        Exec("INSERT INTO HS_tblAllowance (MRowID, BranchID, PeriodID, AllowanceID) VALUES ('HATA', 'CN01', '" & JS_PeriodID & "', 'HATA'), ('HATK', 'CN01', '" & JS_PeriodID & "', 'HATK')")
+        Exec("INSERT INTO HS_tblAllowanceDetail (MRowID, EmpRowID, Amount) VALUES ('HATA', 'HAT1', 200000), ('HATA', 'HAT3', 150000), ('HATK', 'HAT1', 999)")
+    End Sub
+
+    Private Shared Sub OnDialog(Of T As Form)(work As Action(Of T), open As Action)
+        Dim failed As Exception = Nothing
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   Dim f = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible)
+                                   If f Is Nothing Then Return
+                                   timer.Stop()
+                                   Try
+                                       work(f)
+                                   Catch ex As Exception
+                                       failed = ex
+                                   End Try
+                                   If f.Visible AndAlso f.Modal AndAlso f.DialogResult = DialogResult.None Then f.DialogResult = DialogResult.Cancel
+                               End Sub
+        timer.Start()
+        open()
+        timer.Dispose()
+        If failed IsNot Nothing Then Throw failed
+    End Sub
+
     Private Shared Sub Tools(screen As Form)
         Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabDetail")
         tabs.GetType().GetMethod("RaiseHeaderButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(tabs, {tabs.CustomHeaderButtons(0)})
@@ -111,6 +139,21 @@ Public Class HATests
         Assert.Equal(0L, CLng(Scalar("SELECT COUNT(*) FROM HA_tblPaymentDetail")))
     End Sub
 
+    ' HAZ3: the kinds ticked on the dialog are totalled into each employee's salary result (one with none yet gets a row);
+    ' a kind not ticked counts for nothing.
+    <Fact>
+    Public Sub AllowanceCalc_TotalsTheTickedKindsIntoTheResults()
+        Staff()
+        Allowances()
+        OnDialog(Of Welvotro.HA.HA_frmAllowance_Calc)(Sub(f)
+                                                          Dim kinds = Session.Find(Of GridView)(f, "dgvList")
+                                                          kinds.SelectRow(Enumerable.Range(0, kinds.RowCount).Single(Function(i) CStr(kinds.GetRowCellValue(i, "AllowanceID")) = "HATA"))
+                                                          Session.Press(f, "btnPrint")
+                                                      End Sub, Sub() Welvotro.AP.AP_Menu.MenuMdi(New JS_MenuAllow With {.MenuID = "HAZ3"}))
+        Assert.Equal("HAT1=200000 HAT2=0 HAT3=150000", String.Join(" ", {"HAT1", "HAT2", "HAT3"}.Select(Function(e) e & "=" &
+            CDec(Scalar("SELECT IFNULL(MAX(Allowance), 0) FROM HS_tblSalary WHERE PeriodID = '" & JS_PeriodID & "' AND EmpRowID = '" & e & "'")).ToString("0"))))
+    End Sub
+
     ' HA77: an employee who quit in the period is listed with what the period's batches paid him; one still working isn't.
     <Fact>
     Public Sub LeaversReport_ListsWhoQuitWithWhatWasPaid()
@@ -127,15 +170,18 @@ Public Class HATests
 
     ' The reports on the period's salary results: the monthly summary (HA71), one row an employee with a result, and the tax
     ' sheet (HA65), only who had tax withheld; the transfer list (HA73) pays who has a bank account, the cash list (HA74) the others;
-    ' the changes (HA76) set each one's batches of the period against those of the period before.
+    ' the changes (HA76) set each one's batches of the period against those of the period before; the allowances (HA64) list
+    ' each entry.
     <Theory>
     <InlineData("HA71", "RemainAmt", "HAT1=5000000 HAT2=7000000")>
     <InlineData("HA65", "AmountPIT", "HAT1=120000")>
     <InlineData("HA73", "RemainAmt", "HAT1=5000000")>
     <InlineData("HA74", "RemainAmt", "HAT2=7000000")>
     <InlineData("HA76", "DiffAmt", "HAT1=1000000 HAT2=7000000")>
+    <InlineData("HA64", "AllowanceAmt", "HAT1=200000 HAT1=999 HAT3=150000")>
     Public Sub SalaryReports_ShowThePeriodsResults(code As String, column As String, expected As String)
         Staff()
+        Allowances()
         Exec("INSERT INTO HA_tblPayment (MRowID, BranchID, PeriodID) SELECT 'HATQ', 'CN01', MAX(p.PeriodID) FROM AD_tblPeriodList p WHERE p.PeriodID < '" & JS_PeriodID & "'")
         Exec("INSERT INTO HA_tblPayment (MRowID, BranchID, PeriodID) VALUES ('HATP', 'CN01', '" & JS_PeriodID & "')")
         Exec("INSERT INTO HA_tblPaymentDetail (MRowID, EmpRowID, PayAmt) VALUES ('HATQ', 'HAT1', 4000000), ('HATP', 'HAT1', 5000000), ('HATP', 'HAT2', 7000000)")
