@@ -108,9 +108,9 @@ Public Class HATests
     End Sub
 
     ' HAP: the branch's employees come in, each gets the period's net pay (none: 0), and the saved batch comes back on
-    ' reopening with its lines and total, and prints.
+    ' reopening with its lines and total, prints, and is deleted with its lines.
     <Fact>
-    Public Sub Payment_TakesNetPayOfTheBranchsEmployeesSavesReopensAndPrints()
+    Public Sub Payment_TakesNetPayOfTheBranchsEmployeesSavesReopensPrintsAndDeletes()
         Staff()
         Dim screen = NewBatch(False)
         Assert.Equal("HAT1=5000000 HAT2=7000000 HAT3=0", Amounts(Session.Find(Of GridView)(screen, "dgvDetail")))
@@ -127,6 +127,11 @@ Public Class HATests
         Assert.Equal("HAT1=5000000 HAT2=7000000 HAT3=0", Amounts(Session.Find(Of GridView)(reopened, "dgvDetail")))
         Session.Press(reopened, "btnPrint")
         Assert.Equal(3L, CLng(Scalar("SELECT COUNT(*) FROM `z" & JS_OutputName & "_HA_prtPayment` WHERE BankID = 'HATB'")))
+        Using Session.Answer(DialogResult.Yes)
+            Session.Press(reopened, "btnDel")
+        End Using
+        Assert.Equal(0, Session.Find(Of GridView)(Session.Open("HAP"), "dgvList").RowCount)
+        Assert.Equal(0L, CLng(Scalar("SELECT COUNT(*) FROM HA_tblPaymentDetail")))
     End Sub
 
     ' HAP with the allowance box ticked: the amounts are the allowances (HAZ3), and the lines staged for the calculation
