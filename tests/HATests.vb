@@ -66,6 +66,37 @@ Public Class HATests
         If failed IsNot Nothing Then Throw failed
     End Sub
 
+    Private Shared Function Workbook(sheet As String, header As String(), values As String()) As String
+        Dim file = IO.Path.Combine(IO.Path.GetTempPath(), sheet & ".xlsx")
+        Dim row = Function(r As String()) "<row>" & String.Concat(r.Select(Function(v) "<c t=""inlineStr""><is><t>" & Security.SecurityElement.Escape(v) & "</t></is></c>")) & "</row>"
+        Dim ns = "http://schemas.openxmlformats.org/", rels = " xmlns=""" & ns & "package/2006/relationships""><Relationship Id=""rId1"" Type=""" & ns & "officeDocument/2006/relationships/"
+        Dim zips = Reflection.Assembly.Load("System.IO.Compression, Version=4.0.0.0, Culture=neutral, PublicKeyToken=b77a5c561934e089")
+        Dim zip As Object = Activator.CreateInstance(zips.GetType("System.IO.Compression.ZipArchive"), IO.File.Create(file), [Enum].ToObject(zips.GetType("System.IO.Compression.ZipArchiveMode"), 1))
+        For Each part In {({"[Content_Types].xml", "<Types xmlns=""" & ns & "package/2006/content-types""><Default Extension=""rels"" ContentType=""application/vnd.openxmlformats-package.relationships+xml""/><Default Extension=""xml"" ContentType=""application/xml""/><Override PartName=""/xl/workbook.xml"" ContentType=""application/vnd.openxmlformats-officedocument.spreadsheetml.sheet.main+xml""/><Override PartName=""/xl/worksheets/sheet1.xml"" ContentType=""application/vnd.openxmlformats-officedocument.spreadsheetml.worksheet+xml""/></Types>"}),
+                          ({"_rels/.rels", "<Relationships" & rels & "officeDocument"" Target=""xl/workbook.xml""/></Relationships>"}),
+                          ({"xl/workbook.xml", "<workbook xmlns=""" & ns & "spreadsheetml/2006/main"" xmlns:r=""" & ns & "officeDocument/2006/relationships""><sheets><sheet name=""" & sheet & """ sheetId=""1"" r:id=""rId1""/></sheets></workbook>"}),
+                          ({"xl/_rels/workbook.xml.rels", "<Relationships" & rels & "worksheet"" Target=""worksheets/sheet1.xml""/></Relationships>"}),
+                          ({"xl/worksheets/sheet1.xml", "<worksheet xmlns=""" & ns & "spreadsheetml/2006/main""><sheetData>" & row(header) & row(values) & "</sheetData></worksheet>"})}
+            Using w As New IO.StreamWriter(CType(zip.CreateEntry(part(0)).Open(), IO.Stream))
+                w.Write("<?xml version=""1.0"" encoding=""UTF-8""?>" & part(1))
+            End Using
+        Next
+        zip.Dispose()
+        Return file
+    End Function
+
+    ''' <summary>Picks the workbook in the import dialog that open shows, reads it, ticks its sheet and saves, as the user does.</summary>
+    Private Shared Sub Import(file As String, open As Action)
+        OnDialog(Of AP_ImportExcel)(Sub(f)
+                                        Session.Find(Of Control)(f, "txtFile").Text = file
+                                        Session.Find(Of JS_ActionBar)(f, "JS_ActionBar1").SaveEnable = True
+                                        Session.Press(f, "btnSave")
+                                        Session.Find(Of GridView)(f, "dgvSheet").SelectRow(0)
+                                        Session.Press(f, "btnSave")
+                                        If f.DialogResult = DialogResult.None Then f.DialogResult = DialogResult.Cancel
+                                    End Sub, open)
+    End Sub
+
     Private Shared Sub Tools(screen As Form)
         Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabDetail")
         tabs.GetType().GetMethod("RaiseHeaderButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(tabs, {tabs.CustomHeaderButtons(0)})
@@ -132,6 +163,20 @@ Public Class HATests
         End Using
         Assert.Equal(0, Session.Find(Of GridView)(Session.Open("HAP"), "dgvList").RowCount)
         Assert.Equal(0L, CLng(Scalar("SELECT COUNT(*) FROM HA_tblPaymentDetail")))
+    End Sub
+
+    ' HAP's Excel tool: the sheet's lines come in with the employee's name and the bank's.
+    <Fact>
+    Public Sub Payment_TakesItsLinesFromExcel()
+        Staff()
+        Dim screen = Session.Open("HAP")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "cmbBranchID", "CN01")
+        Tools(screen)
+        Import(Workbook("HA_tmpPayment", {"EmpID", "PayAmt", "BankFee", "BankObjID", "Remark"}, {"HAT2", "6500000", "11000", "HATB", "Excel"}), Sub() Session.Press(screen, "btnExcel"))
+        Dim lines = Session.Find(Of GridView)(screen, "dgvDetail")
+        Assert.Equal(1, lines.RowCount)
+        Assert.Equal("Nhân viên 2 6500000 Ngân hàng thử", lines.GetRowCellValue(0, "EmpName") & " " & CDec(lines.GetRowCellValue(0, "PayAmt")).ToString("0") & " " & lines.GetRowCellValue(0, "BankObjName"))
     End Sub
 
     ' HAP with the allowance box ticked: the amounts are the allowances (HAZ3), and the lines staged for the calculation
