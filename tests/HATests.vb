@@ -179,6 +179,23 @@ Public Class HATests
         Assert.Equal("Nhân viên 2 6500000 Ngân hàng thử", lines.GetRowCellValue(0, "EmpName") & " " & CDec(lines.GetRowCellValue(0, "PayAmt")).ToString("0") & " " & lines.GetRowCellValue(0, "BankObjName"))
     End Sub
 
+    ' HAP's employee picker: the employees picked in it become lines.
+    <Fact>
+    Public Sub Payment_TakesThePickedEmployees()
+        Staff()
+        Dim screen = Session.Open("HAP")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "cmbBranchID", "CN01")
+        Tools(screen)
+        OnDialog(Of Welvotro.HR.HR_frmEmpMulti)(Sub(f)
+                                                    Dim staff = Session.Find(Of GridView)(f, "dgvList")
+                                                    Session.Press(f, "btnFind")
+                                                    staff.SelectRow(Enumerable.Range(0, staff.RowCount).Single(Function(i) CStr(staff.GetRowCellValue(i, "EmpID")) = "HAT3"))
+                                                    Session.Press(f, "btnSave")
+                                                End Sub, Sub() Session.Press(screen, "btnSelect"))
+        Assert.Equal("HAT3=0", Amounts(Session.Find(Of GridView)(screen, "dgvDetail")))
+    End Sub
+
     ' HAP with the allowance box ticked: the amounts are the allowances (HAZ3), and the lines staged for the calculation
     ' don't stay behind unsaved.
     <Fact>
