@@ -235,13 +235,14 @@ Public Class HATests
         Assert.Equal("HAT1 4000000 11000", grid.GetRowCellValue(0, "EmpID") & " " & CDec(grid.GetRowCellValue(0, "PayAmt")).ToString("0") & " " & CDec(grid.GetRowCellValue(0, "BankFee")).ToString("0"))
     End Sub
 
-    ' The reports on the period's salary results: the monthly summary (HA71), one row an employee with a result, and the tax
+    ' The reports on the period's salary results: the monthly summary (HA71) and the pay slips (HA75), one row an employee with a result, and the tax
     ' sheet (HA65), only who had tax withheld; the transfer list (HA73) pays who has a bank account, the cash list (HA74) the others;
     ' the changes (HA76) set each one's batches of the period against those of the period before; the allowances (HA64) list
     ' each entry.
     <Theory>
     <InlineData("HA71", "RemainAmt", "HAT1=5000000 HAT2=7000000")>
     <InlineData("HA65", "AmountPIT", "HAT1=120000")>
+    <InlineData("HA75", "RemainAmt", "HAT1=5000000 HAT2=7000000")>
     <InlineData("HA73", "RemainAmt", "HAT1=5000000")>
     <InlineData("HA74", "RemainAmt", "HAT2=7000000")>
     <InlineData("HA76", "DiffAmt", "HAT1=1000000 HAT2=7000000")>

@@ -1,9 +1,12 @@
 -- HS salary results: one row an employee and period, written by the salary calculation (HAZ2/HS_spMaster_Calc), with the
--- totals that the summary reports and HA's payment batches read (Allowance: the allowance calculation's part; RemainAmt: net pay).
+-- rates it used and the totals that the summary reports, the pay slips and HA's payment batches read (Allowance: the allowance calculation's part; RemainAmt: net pay).
 
 CREATE TABLE HS_tblSalary (
     PeriodID    VARCHAR(10)   NOT NULL,
     EmpRowID    VARCHAR(20)   NOT NULL,
+    SalaryBasic DECIMAL(18,2) NOT NULL DEFAULT 0,
+    SalaryInsur DECIMAL(18,2) NOT NULL DEFAULT 0,
+    SalaryBonus DECIMAL(18,2) NOT NULL DEFAULT 0,
     WorkDayO    DECIMAL(18,2) NOT NULL DEFAULT 0,
     WorkDayB    DECIMAL(18,2) NOT NULL DEFAULT 0,
     OffDay2     DECIMAL(18,2) NOT NULL DEFAULT 0,
@@ -103,6 +106,31 @@ BEGIN
      ORDER BY e.DepartID3, e.EmpID;
     DROP TEMPORARY TABLE IF EXISTS HR_tmpEmp;
     CALL HR_spOutput(OutputName, 'HS_tmpPayment2', IsReturn);
+END //
+
+DELIMITER ;
+
+DELIMITER //
+
+-- HA75/HS's pay slip: each employee's results of the period with the rates the calculation used, written as
+-- z<OutputName>_HS_tmpSalaryCard3, which the pivot reads.
+CREATE PROCEDURE HS_rptSalaryCard(IN SessionID VARCHAR(20), IN PeriodID VARCHAR(10), IN DepartID VARCHAR(50), IN EmpID VARCHAR(20),
+    IN IsAudit BOOLEAN, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN UserID VARCHAR(20), IN OutputName VARCHAR(100))
+BEGIN
+    DECLARE vDate2 DATE DEFAULT CURDATE();
+    SELECT p.Date2 INTO vDate2 FROM AD_tblPeriodList p WHERE p.PeriodID = PeriodID;
+    CALL HR_spEmpList_OnDate(vDate2);
+    DROP TEMPORARY TABLE IF EXISTS HR_tmpOut;
+    CREATE TEMPORARY TABLE HR_tmpOut AS
+    SELECT e.BranchID3 AS BranchID, e.DepartID3 AS DepartID, e.DepartName, e.EmpID, e.EmpName, e.JobTitleName1, s.PeriodID,
+           s.SalaryBasic, s.SalaryInsur, s.SalaryBonus, s.WorkDayO, s.WorkDayB, s.OffDay2, s.SalaryAmt1, s.SalaryAmt2, s.SalaryAmt,
+           s.Allowance, s.BonusAmt, s.IncomeAmt1, s.IncomeAmt2, s.InsurAmt, s.UnionAmt, s.AmountPIT, s.AdvanceAmt, s.RemainAmt
+      FROM HS_tblSalary s
+      JOIN HR_tmpEmp e ON e.EmpRowID = s.EmpRowID
+     WHERE s.PeriodID = PeriodID AND e.DepartID3 LIKE HR_fnLike(DepartID) AND e.EmpID LIKE HR_fnLike(EmpID)
+     ORDER BY e.DepartID3, e.EmpID;
+    DROP TEMPORARY TABLE IF EXISTS HR_tmpEmp;
+    CALL HR_spOutput(OutputName, 'HS_tmpSalaryCard3', IsReturn);
 END //
 
 DELIMITER ;
