@@ -1,0 +1,263 @@
+Imports DevExpress.XtraGrid.Views.Grid
+
+' HA's payroll screens: the shift list on HT's shifts (HAS), the salary payment batches (HAP) filled from the branch's
+' employees and the period's salary results, and the leavers' report (HA77) on those batches.
+' Employees, their jobs and the salary results are put in as rows.
+<Collection("Program")>
+Public Class HATests
+    Private Shared Sub Exec(sql As String)
+        With JS_SVR
+            .SqlCmdType = CommandType.Text
+            .SqlText = sql
+            .SqlParaClear()
+            .ExecNonTrans()
+        End With
+    End Sub
+
+    Private Shared Function Scalar(sql As String) As Object
+        With JS_SVR
+            .SqlCmdType = CommandType.Text
+            .SqlText = sql
+            .SqlParaClear()
+            Return .ReturnDataTable().Rows(0)(0)
+        End With
+    End Function
+
+    ' Two employees of branch CN01 with results in the current period (net 5,000,000 and 7,000,000; allowances 300,000
+    ' and none; tax 120,000 and none), a third with no result, and the bank; no batches.
+    Private Shared Sub Staff()
+        Exec("DELETE FROM HA_tblPaymentDetail") : Exec("DELETE FROM HA_tblPayment")
+        Exec("DELETE FROM HR_tblEmpJob WHERE EmpRowID LIKE 'HAT%'") : Exec("DELETE FROM HR_tblEmpQuit WHERE EmpRowID LIKE 'HAT%'")
+        Exec("DELETE FROM HR_tblEmpBank WHERE EmpRowID LIKE 'HAT%'") : Exec("DELETE FROM HR_tblEmpList WHERE EmpRowID LIKE 'HAT%'") : Exec("DELETE FROM HS_tblSalary WHERE EmpRowID LIKE 'HAT%'")
+        Exec("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, IsBank) VALUES ('HATB', 'Ngân hàng thử', 1)")
+        For Each e In {"1", "2", "3"}
+            Exec("INSERT INTO HR_tblEmpList (EmpRowID, EmpID, EmpName, EnterDate) VALUES ('HAT" & e & "', 'HAT" & e & "', 'Nhân viên " & e & "', '2025-01-01')")
+            Exec("INSERT INTO HR_tblEmpJob (RowID, EmpRowID, BranchID, Date1) VALUES ('HAT" & e & "', 'HAT" & e & "', 'CN01', '2025-01-01')")
+        Next
+        Exec("INSERT INTO HS_tblSalary (PeriodID, EmpRowID, Allowance, AmountPIT, RemainAmt) VALUES ('" & JS_PeriodID & "', 'HAT1', 300000, 120000, 5000000), ('" &
+             JS_PeriodID & "', 'HAT2', 0, 0, 7000000)")
+    End Sub
+
+    ' Two approved allowance kinds of the branch with the period's entries: HATA 200,000 to HAT1 and 150,000 to HAT3, HATK 999 to HAT1.
+    Private Shared Sub Allowances()
+        Exec("DELETE FROM HS_tblAllowanceDetail") : Exec("DELETE FROM HS_tblAllowance") : Exec("DELETE FROM HR_tblAllowance WHERE AllowanceID LIKE 'HAT%'")
+        Exec("INSERT INTO HR_tblAllowance (AllowanceID, AllowanceName1, BranchID, CalcID) VALUES ('HATA', 'Phụ cấp thử', 'CN01', 'C01'), ('HATK', 'Biệt lệ thử', 'CN01', 'C01')")
+        Exec("INSERT INTO HS_tblAllowance (MRowID, BranchID, PeriodID, AllowanceID) VALUES ('HATA', 'CN01', '" & JS_PeriodID & "', 'HATA'), ('HATK', 'CN01', '" & JS_PeriodID & "', 'HATK')")
+        Exec("INSERT INTO HS_tblAllowanceDetail (MRowID, EmpRowID, Amount) VALUES ('HATA', 'HAT1', 200000), ('HATA', 'HAT3', 150000), ('HATK', 'HAT1', 999)")
+    End Sub
+
+    Private Shared Sub OnDialog(Of T As Form)(work As Action(Of T), open As Action)
+        Dim failed As Exception = Nothing
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   Dim f = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible)
+                                   If f Is Nothing Then Return
+                                   timer.Stop()
+                                   Try
+                                       work(f)
+                                   Catch ex As Exception
+                                       failed = ex
+                                   End Try
+                                   If f.Visible AndAlso f.Modal AndAlso f.DialogResult = DialogResult.None Then f.DialogResult = DialogResult.Cancel
+                               End Sub
+        timer.Start()
+        open()
+        timer.Dispose()
+        If failed IsNot Nothing Then Throw failed
+    End Sub
+
+    Private Shared Function Workbook(sheet As String, header As String(), values As String()) As String
+        Dim file = IO.Path.Combine(IO.Path.GetTempPath(), sheet & ".xlsx")
+        Dim row = Function(r As String()) "<row>" & String.Concat(r.Select(Function(v) "<c t=""inlineStr""><is><t>" & Security.SecurityElement.Escape(v) & "</t></is></c>")) & "</row>"
+        Dim ns = "http://schemas.openxmlformats.org/", rels = " xmlns=""" & ns & "package/2006/relationships""><Relationship Id=""rId1"" Type=""" & ns & "officeDocument/2006/relationships/"
+        Dim zips = Reflection.Assembly.Load("System.IO.Compression, Version=4.0.0.0, Culture=neutral, PublicKeyToken=b77a5c561934e089")
+        Dim zip As Object = Activator.CreateInstance(zips.GetType("System.IO.Compression.ZipArchive"), IO.File.Create(file), [Enum].ToObject(zips.GetType("System.IO.Compression.ZipArchiveMode"), 1))
+        For Each part In {({"[Content_Types].xml", "<Types xmlns=""" & ns & "package/2006/content-types""><Default Extension=""rels"" ContentType=""application/vnd.openxmlformats-package.relationships+xml""/><Default Extension=""xml"" ContentType=""application/xml""/><Override PartName=""/xl/workbook.xml"" ContentType=""application/vnd.openxmlformats-officedocument.spreadsheetml.sheet.main+xml""/><Override PartName=""/xl/worksheets/sheet1.xml"" ContentType=""application/vnd.openxmlformats-officedocument.spreadsheetml.worksheet+xml""/></Types>"}),
+                          ({"_rels/.rels", "<Relationships" & rels & "officeDocument"" Target=""xl/workbook.xml""/></Relationships>"}),
+                          ({"xl/workbook.xml", "<workbook xmlns=""" & ns & "spreadsheetml/2006/main"" xmlns:r=""" & ns & "officeDocument/2006/relationships""><sheets><sheet name=""" & sheet & """ sheetId=""1"" r:id=""rId1""/></sheets></workbook>"}),
+                          ({"xl/_rels/workbook.xml.rels", "<Relationships" & rels & "worksheet"" Target=""worksheets/sheet1.xml""/></Relationships>"}),
+                          ({"xl/worksheets/sheet1.xml", "<worksheet xmlns=""" & ns & "spreadsheetml/2006/main""><sheetData>" & row(header) & row(values) & "</sheetData></worksheet>"})}
+            Using w As New IO.StreamWriter(CType(zip.CreateEntry(part(0)).Open(), IO.Stream))
+                w.Write("<?xml version=""1.0"" encoding=""UTF-8""?>" & part(1))
+            End Using
+        Next
+        zip.Dispose()
+        Return file
+    End Function
+
+    ''' <summary>Picks the workbook in the import dialog that open shows, reads it, ticks its sheet and saves, as the user does.</summary>
+    Private Shared Sub Import(file As String, open As Action)
+        OnDialog(Of AP_ImportExcel)(Sub(f)
+                                        Session.Find(Of Control)(f, "txtFile").Text = file
+                                        Session.Find(Of JS_ActionBar)(f, "JS_ActionBar1").SaveEnable = True
+                                        Session.Press(f, "btnSave")
+                                        Session.Find(Of GridView)(f, "dgvSheet").SelectRow(0)
+                                        Session.Press(f, "btnSave")
+                                        If f.DialogResult = DialogResult.None Then f.DialogResult = DialogResult.Cancel
+                                    End Sub, open)
+    End Sub
+
+    Private Shared Sub Tools(screen As Form)
+        Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabDetail")
+        tabs.GetType().GetMethod("RaiseHeaderButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(tabs, {tabs.CustomHeaderButtons(0)})
+    End Sub
+
+    ' A new batch of branch CN01 with the branch's employees (Lấy nhân viên), their amounts set from the results (Tính số tiền).
+    Private Shared Function NewBatch(isAllowance As Boolean) As Form
+        Dim screen = Session.Open("HAP")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "cmbBranchID", "CN01")
+        Session.Enter(screen, "cmbBankObjID", "HATB")
+        Session.Enter(screen, "txtMemo1", "Lương thử")
+        Tools(screen)
+        Session.Press(screen, "btnGet")
+        Session.Enter(screen, "chkIsAllowance", isAllowance)
+        Tools(screen)
+        Session.Press(screen, "btnSet")
+        Return screen
+    End Function
+
+    Private Shared Function Amounts(grid As GridView) As String
+        Return String.Join(" ", Enumerable.Range(0, grid.RowCount).Select(Function(i) grid.GetRowCellValue(i, "EmpID") & "=" & CDec(grid.GetRowCellValue(i, "PayAmt")).ToString("0")))
+    End Function
+
+    ' HAS: a shift entered in HT's list shows; its audit code and hours are edited and saved, and come back on reopening,
+    ' the hours written to HT's shift.
+    <Fact>
+    Public Sub ShiftList_SavesTheAuditCodeAndHoursOfHTsShift()
+        Exec("DELETE FROM HA_tblShiftList") : Exec("DELETE FROM HT_tblShiftList")
+        Exec("INSERT INTO HT_tblShiftList (ShiftID, ShiftName1, ShiftHour, Time1, Time2, Time3, Time4) VALUES ('HATS', 'Ca thử', 8, '2026-01-01 07:00', '2026-01-01 16:00', '2026-01-01 11:00', '2026-01-01 12:00')")
+        Dim screen = Session.Open("HAS")
+        Assert.Equal("Ca thử", Session.Find(Of GridView)(screen, "dgvList").GetRowCellValue(0, "ShiftName1"))
+        Session.Press(screen, "btnEdit")
+        Session.Enter(screen, "txtAuditID", "A7")
+        Session.Enter(screen, "nudShiftHour", 7.5D)
+        Session.Press(screen, "btnSave")
+        Dim reopened = Session.Open("HAS")
+        Assert.Equal("A7", Session.Find(Of Control)(reopened, "txtAuditID").Text)
+        Assert.Equal(7.5D, CDec(Scalar("SELECT ShiftHour FROM HT_tblShiftList WHERE ShiftID = 'HATS'")))
+    End Sub
+
+    ' HAP: the branch's employees come in, each gets the period's net pay (none: 0), and the saved batch comes back on
+    ' reopening with its lines and total, prints, and is deleted with its lines.
+    <Fact>
+    Public Sub Payment_TakesNetPayOfTheBranchsEmployeesSavesReopensPrintsAndDeletes()
+        Staff()
+        Dim screen = NewBatch(False)
+        Assert.Equal("HAT1=5000000 HAT2=7000000 HAT3=0", Amounts(Session.Find(Of GridView)(screen, "dgvDetail")))
+        Using Session.Answer(DialogResult.Cancel)
+            Session.Press(screen, "btnSave")
+        End Using
+        Dim reopened = Session.Open("HAP")
+        Dim list = Session.Find(Of GridView)(reopened, "dgvList")
+        Assert.Equal(1, list.RowCount)
+        Assert.Equal("HAZ2 3 12000000", list.GetRowCellValue(0, "SysID") & " " & list.GetRowCellValue(0, "EmpCount") & " " & CDec(list.GetRowCellValue(0, "PayAmt")).ToString("0"))
+        Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(reopened, "tabList")
+        tabs.SelectedTabPage = Session.Find(Of DevExpress.XtraTab.XtraTabPage)(reopened, "pageDoc")
+        Application.DoEvents()
+        Assert.Equal("HAT1=5000000 HAT2=7000000 HAT3=0", Amounts(Session.Find(Of GridView)(reopened, "dgvDetail")))
+        Session.Press(reopened, "btnPrint")
+        Assert.Equal(3L, CLng(Scalar("SELECT COUNT(*) FROM `z" & JS_OutputName & "_HA_prtPayment` WHERE BankID = 'HATB'")))
+        Using Session.Answer(DialogResult.Yes)
+            Session.Press(reopened, "btnDel")
+        End Using
+        Assert.Equal(0, Session.Find(Of GridView)(Session.Open("HAP"), "dgvList").RowCount)
+        Assert.Equal(0L, CLng(Scalar("SELECT COUNT(*) FROM HA_tblPaymentDetail")))
+    End Sub
+
+    ' HAP's Excel tool: the sheet's lines come in with the employee's name and the bank's.
+    <Fact>
+    Public Sub Payment_TakesItsLinesFromExcel()
+        Staff()
+        Dim screen = Session.Open("HAP")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "cmbBranchID", "CN01")
+        Tools(screen)
+        Import(Workbook("HA_tmpPayment", {"EmpID", "PayAmt", "BankFee", "BankObjID", "Remark"}, {"HAT2", "6500000", "11000", "HATB", "Excel"}), Sub() Session.Press(screen, "btnExcel"))
+        Dim lines = Session.Find(Of GridView)(screen, "dgvDetail")
+        Assert.Equal(1, lines.RowCount)
+        Assert.Equal("Nhân viên 2 6500000 Ngân hàng thử", lines.GetRowCellValue(0, "EmpName") & " " & CDec(lines.GetRowCellValue(0, "PayAmt")).ToString("0") & " " & lines.GetRowCellValue(0, "BankObjName"))
+    End Sub
+
+    ' HAP's employee picker: the employees picked in it become lines.
+    <Fact>
+    Public Sub Payment_TakesThePickedEmployees()
+        Staff()
+        Dim screen = Session.Open("HAP")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "cmbBranchID", "CN01")
+        Tools(screen)
+        OnDialog(Of Welvotro.HR.HR_frmEmpMulti)(Sub(f)
+                                                    Dim staff = Session.Find(Of GridView)(f, "dgvList")
+                                                    Session.Press(f, "btnFind")
+                                                    staff.SelectRow(Enumerable.Range(0, staff.RowCount).Single(Function(i) CStr(staff.GetRowCellValue(i, "EmpID")) = "HAT3"))
+                                                    Session.Press(f, "btnSave")
+                                                End Sub, Sub() Session.Press(screen, "btnSelect"))
+        Assert.Equal("HAT3=0", Amounts(Session.Find(Of GridView)(screen, "dgvDetail")))
+    End Sub
+
+    ' HAP with the allowance box ticked: the amounts are the allowances (HAZ3), and the lines staged for the calculation
+    ' don't stay behind unsaved.
+    <Fact>
+    Public Sub Payment_TakesTheAllowancesWhenTicked()
+        Staff()
+        Dim screen = NewBatch(True)
+        Assert.Equal("HAT1=300000 HAT2=0 HAT3=0", Amounts(Session.Find(Of GridView)(screen, "dgvDetail")))
+        Assert.Equal(0L, CLng(Scalar("SELECT COUNT(*) FROM HA_tblPaymentDetail")))
+    End Sub
+
+    ' HAZ3: the kinds ticked on the dialog are totalled into each employee's salary result (one with none yet gets a row);
+    ' a kind not ticked counts for nothing.
+    <Fact>
+    Public Sub AllowanceCalc_TotalsTheTickedKindsIntoTheResults()
+        Staff()
+        Allowances()
+        OnDialog(Of Welvotro.HA.HA_frmAllowance_Calc)(Sub(f)
+                                                          Dim kinds = Session.Find(Of GridView)(f, "dgvList")
+                                                          kinds.SelectRow(Enumerable.Range(0, kinds.RowCount).Single(Function(i) CStr(kinds.GetRowCellValue(i, "AllowanceID")) = "HATA"))
+                                                          Session.Press(f, "btnPrint")
+                                                      End Sub, Sub() Welvotro.AP.AP_Menu.MenuMdi(New JS_MenuAllow With {.MenuID = "HAZ3"}))
+        Assert.Equal("HAT1=200000 HAT2=0 HAT3=150000", String.Join(" ", {"HAT1", "HAT2", "HAT3"}.Select(Function(e) e & "=" &
+            CDec(Scalar("SELECT IFNULL(MAX(Allowance), 0) FROM HS_tblSalary WHERE PeriodID = '" & JS_PeriodID & "' AND EmpRowID = '" & e & "'")).ToString("0"))))
+    End Sub
+
+    ' HA77: an employee who quit in the period is listed with what the period's batches paid him; one still working isn't.
+    <Fact>
+    Public Sub LeaversReport_ListsWhoQuitWithWhatWasPaid()
+        Staff()
+        Exec("INSERT INTO HA_tblPayment (MRowID, BranchID, PeriodID) VALUES ('HATP', 'CN01', '" & JS_PeriodID & "')")
+        Exec("INSERT INTO HA_tblPaymentDetail (MRowID, EmpRowID, PayAmt, BankFee) VALUES ('HATP', 'HAT1', 4000000, 11000), ('HATP', 'HAT2', 6000000, 0)")
+        Exec("INSERT INTO HR_tblEmpQuit (RowID, EmpRowID, QuitID, Date1) SELECT 'HAT1', 'HAT1', 'Q1', p.Date1 + INTERVAL 9 DAY FROM AD_tblPeriodList p WHERE p.PeriodID = '" & JS_PeriodID & "'")
+        Dim screen = Session.Open("HA77")
+        Session.Press(screen, "btnGrid")
+        Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
+        Assert.Equal(1, grid.RowCount)
+        Assert.Equal("HAT1 4000000 11000", grid.GetRowCellValue(0, "EmpID") & " " & CDec(grid.GetRowCellValue(0, "PayAmt")).ToString("0") & " " & CDec(grid.GetRowCellValue(0, "BankFee")).ToString("0"))
+    End Sub
+
+    ' The reports on the period's salary results: the monthly summary (HA71) and the pay slips (HA75), one row an employee with a result, and the tax
+    ' sheet (HA65), only who had tax withheld; the transfer list (HA73) pays who has a bank account, the cash list (HA74) the others;
+    ' the changes (HA76) set each one's batches of the period against those of the period before; the allowances (HA64) list
+    ' each entry.
+    <Theory>
+    <InlineData("HA71", "RemainAmt", "HAT1=5000000 HAT2=7000000")>
+    <InlineData("HA65", "AmountPIT", "HAT1=120000")>
+    <InlineData("HA75", "RemainAmt", "HAT1=5000000 HAT2=7000000")>
+    <InlineData("HA73", "RemainAmt", "HAT1=5000000")>
+    <InlineData("HA74", "RemainAmt", "HAT2=7000000")>
+    <InlineData("HA76", "DiffAmt", "HAT1=1000000 HAT2=7000000")>
+    <InlineData("HA64", "AllowanceAmt", "HAT1=200000 HAT1=999 HAT3=150000")>
+    Public Sub SalaryReports_ShowThePeriodsResults(code As String, column As String, expected As String)
+        Staff()
+        Allowances()
+        Exec("INSERT INTO HA_tblPayment (MRowID, BranchID, PeriodID) SELECT 'HATQ', 'CN01', MAX(p.PeriodID) FROM AD_tblPeriodList p WHERE p.PeriodID < '" & JS_PeriodID & "'")
+        Exec("INSERT INTO HA_tblPayment (MRowID, BranchID, PeriodID) VALUES ('HATP', 'CN01', '" & JS_PeriodID & "')")
+        Exec("INSERT INTO HA_tblPaymentDetail (MRowID, EmpRowID, PayAmt) VALUES ('HATQ', 'HAT1', 4000000), ('HATP', 'HAT1', 5000000), ('HATP', 'HAT2', 7000000)")
+        Exec("INSERT INTO HR_tblEmpBank (RowID, EmpRowID, BankObjID, AcctNo, Date1) VALUES ('HAT1', 'HAT1', 'HATB', '0011', '2025-01-01')")
+        Dim screen = Session.Open(code)
+        Session.Press(screen, "btnGrid")
+        Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
+        Dim rows = Enumerable.Range(0, grid.RowCount).Where(Function(i) CStr(grid.GetRowCellValue(i, "EmpID")).StartsWith("HAT"))
+        Assert.Equal(expected, String.Join(" ", rows.Select(Function(i) grid.GetRowCellValue(i, "EmpID") & "=" & CDec(grid.GetRowCellValue(i, column)).ToString("0"))))
+    End Sub
+End Class
