@@ -102,7 +102,7 @@ ALTER TABLE MM_tmpOrderM ADD SessionID VARCHAR(20) NOT NULL FIRST, DROP PRIMARY 
 
 DELIMITER //
 
--- The orders of TransID that Where selects (alias M = the order; A = the user's right on its branch, read by the list's Except).
+-- The orders of TransID (every order for a caller that is not itself an order, MO or OO) that Where selects (alias M = the order; A = the user's right on its branch, read by the list's Except).
 CREATE PROCEDURE MM_spOrder_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
     SET @MM_user = IFNULL(UserID, ''), @MM_trans = IFNULL(TransID, '');
@@ -110,7 +110,7 @@ BEGIN
         'IFNULL(c.ObjectName1, '''') AS ObjectName1, 0 AS ProcPer, 0 AS iColor, 0 AS ProgrMF, 0 AS ProgrMM, ',
         '(SELECT IFNULL(SUM(f.QtyUM1), 0) FROM MM_tblOrderF f WHERE f.MRowID = o.MRowID AND f.IsScrap = 0) AS QtyUM1 ',
         'FROM MM_tblOrder o LEFT JOIN CL_tblObjectList c ON c.ObjectID = o.ObjectID ',
-        'WHERE (o.TransID = ? OR ? NOT IN (SELECT t.TransID FROM AD_tblTransList t WHERE t.ModuleID IN (''MM'', ''OM'')))) M ',
+        'WHERE (o.TransID = ? OR ? NOT IN (''MO'', ''OO''))) M ',
         'LEFT JOIN (SELECT a.BranchID AS aBranchID, a.iSPC FROM AD_tblMenuAllow a WHERE a.UserID = ? AND a.MenuID = ?) A ON A.aBranchID = M.BranchID ',
         IFNULL(`Where`, ''), ' ORDER BY M.OrderDate, M.OrderID');
     PREPARE MM_stmt FROM @MM_sql;
