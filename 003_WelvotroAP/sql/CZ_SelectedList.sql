@@ -7,7 +7,7 @@ CREATE TABLE CZ_tblSelectedList (
     MRowID      VARCHAR(20)  NOT NULL,
     EntryID     VARCHAR(50)  NOT NULL DEFAULT '',
     CreatedDate DATETIME     NOT NULL DEFAULT CURRENT_TIMESTAMP,
-    PRIMARY KEY (SessionID, MRowID)
+    PRIMARY KEY (SessionID, MRowID, EntryID)
 );
 
 DELIMITER //

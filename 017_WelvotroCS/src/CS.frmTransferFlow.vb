@@ -290,6 +290,15 @@ Public Class CS_frmTransferFlow
         End With
     End Sub
 
+    Private Sub btnHRM4_Click(sender As Object, e As EventArgs) Handles btnHRM4.Click
+        With New CS_frmTransferHT
+            .MenuAllow = Me.MenuAllow.Clone
+            .DataID = cmbDataID.Text
+            .PeriodID = AP_PeriodDate1.PeriodID
+            .ShowDialog()
+        End With
+    End Sub
+
     Private Sub btnHRM7_Click(sender As Object, e As EventArgs) Handles btnHRM7.Click
         Libs.JS_Funs.JS_WaitFormShow()
         If Not Disable(False) Then Exit Sub

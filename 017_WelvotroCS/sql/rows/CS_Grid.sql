@@ -1,0 +1,36 @@
+-- Start-up rows: the grid layouts (AP_tblGridList, AP_tblGridColu) of CS's screens and of the transfer steps CSDG opens.
+INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly) VALUES
+('CSJ', N'Trung tâm chi phí', 1),
+('CSC', N'Khoản mục chi phí', 1),
+('CSS', N'Công đoạn sản xuất', 1),
+('CSIC', N'Danh mục mã màu', 1),
+('CSIZ', N'Danh mục mã size', 1),
+('CSG', N'Nhóm hàng hóa, vật tư', 0),
+('CSI', N'Từ điển hàng, vật tư', 1),
+('CSU', N'Đơn vị tính', 1),
+('CSOG', N'Nhóm đối tượng', 1),
+('CSO', N'Đối tượng', 0),
+('CSN', N'Định mức nguyên vật liệu', 1),
+('CSDGCL', N'Chuyển hệ thống danh mục', 1),
+('CSDGHT', N'Chuyển dữ liệu chấm công', 1),
+('CSDGAT', N'Chuyển nghiệp vụ thuần kế toán', 1),
+('CSDGOT', N'Chuyển nghiệp vụ trước kế toán', 1),
+('CSDGHR', N'Chuyển thông tin nhân sự', 1);
+
+INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColEditor, ColIndex, IsAllowEdit) VALUES
+('CSJ', 'JobID', 'JobID', N'Mã trung tâm', 100, 4, 0, 1, 0), ('CSJ', 'JobName1', 'JobName1', N'Tên trung tâm', 250, 4, 0, 2, 0), ('CSJ', 'JobName2', 'JobName2', N'Tên tiếng Anh', 200, 4, 0, 3, 0), ('CSJ', 'IsProduct', 'IsProduct', N'Sản phẩm', 60, 1, 5, 4, 0),
+('CSC', 'CostID', 'CostID', N'Mã khoản mục', 100, 4, 0, 1, 0), ('CSC', 'CostName1', 'CostName1', N'Tên khoản mục', 250, 4, 0, 2, 0), ('CSC', 'CostName2', 'CostName2', N'Tên tiếng Anh', 200, 4, 0, 3, 0),
+('CSS', 'StageID', 'StageID', N'Mã công đoạn', 100, 4, 0, 1, 0), ('CSS', 'StageName1', 'StageName1', N'Tên công đoạn', 250, 4, 0, 2, 0), ('CSS', 'StageName2', 'StageName2', N'Tên tiếng Anh', 200, 4, 0, 3, 0), ('CSS', 'iStage', 'iStage', N'Loại', 60, 1, 0, 4, 0),
+('CSIC', 'ColorID', 'ColorID', N'Mã màu', 100, 4, 0, 1, 0), ('CSIC', 'ColorName1', 'ColorName1', N'Tên màu', 250, 4, 0, 2, 0), ('CSIC', 'ColorName2', 'ColorName2', N'Tên tiếng Anh', 200, 4, 0, 3, 0),
+('CSIZ', 'SizeID', 'SizeID', N'Mã size', 100, 4, 0, 1, 0), ('CSIZ', 'SizeName1', 'SizeName1', N'Tên size', 250, 4, 0, 2, 0), ('CSIZ', 'SizeName2', 'SizeName2', N'Tên tiếng Anh', 200, 4, 0, 3, 0), ('CSIZ', 'Length', 'Length', N'Dài', 70, 2, 0, 4, 0), ('CSIZ', 'Width', 'Width', N'Rộng', 70, 2, 0, 5, 0), ('CSIZ', 'Height', 'Height', N'Cao', 70, 2, 0, 6, 0),
+('CSG', 'ItemGrpID', 'ItemGrpID', N'Mã nhóm', 100, 4, 0, 1, 0), ('CSG', 'ItemGrpName1', 'ItemGrpName1', N'Tên nhóm', 220, 4, 0, 2, 0), ('CSG', 'UMID', 'UMID', N'Đơn vị tính', 80, 4, 0, 3, 0), ('CSG', 'iItem', 'iItem', N'Loại hàng', 60, 1, 0, 4, 0), ('CSG', 'StoreID', 'StoreID', N'Kho', 90, 4, 6, 5, 1), ('CSG', 'IvmAcctID', 'IvmAcctID', N'TK hàng hóa', 90, 4, 6, 6, 1), ('CSG', 'OffAcctID', 'OffAcctID', N'TK hàng đi đường', 90, 4, 6, 7, 1), ('CSG', 'CostAcctID', 'CostAcctID', N'TK chi phí', 90, 4, 6, 8, 1), ('CSG', 'SaleAcctID', 'SaleAcctID', N'TK doanh thu', 90, 4, 6, 9, 1), ('CSG', 'JobID', 'JobID', N'Trung tâm chi phí', 100, 4, 6, 10, 1), ('CSG', 'StageID', 'StageID', N'Công đoạn', 100, 4, 6, 11, 1),
+('CSI', 'ItemID', 'ItemID', N'Mã hàng', 110, 4, 0, 1, 0), ('CSI', 'ItemName1', 'ItemName1', N'Tên hàng', 250, 4, 0, 2, 0), ('CSI', 'ItemName2', 'ItemName2', N'Tên tiếng Anh', 200, 4, 0, 3, 0), ('CSI', 'ItemGrpID', 'ItemGrpID', N'Nhóm hàng', 90, 4, 0, 4, 0), ('CSI', 'UMID', 'UMID', N'Đơn vị tính', 80, 4, 0, 5, 0), ('CSI', 'iItem', 'iItem', N'Loại hàng', 60, 1, 0, 6, 0),
+('CSU', 'UMID', 'UMID', N'Mã đơn vị', 100, 4, 0, 1, 0), ('CSU', 'UMName1', 'UMName1', N'Tên đơn vị', 220, 4, 0, 2, 0), ('CSU', 'UMName2', 'UMName2', N'Tên tiếng Anh', 200, 4, 0, 3, 0),
+('CSOG', 'ObjGrpID', 'ObjGrpID', N'Mã nhóm', 100, 4, 0, 1, 0), ('CSOG', 'ObjGrpName1', 'ObjGrpName1', N'Tên nhóm', 250, 4, 0, 2, 0), ('CSOG', 'ObjGrpName2', 'ObjGrpName2', N'Tên tiếng Anh', 200, 4, 0, 3, 0),
+('CSO', 'ObjectID', 'ObjectID', N'Mã đối tượng', 100, 4, 0, 1, 0), ('CSO', 'ObjectName1', 'ObjectName1', N'Tên đối tượng', 250, 4, 0, 2, 0), ('CSO', 'ObjGrpID', 'ObjGrpID', N'Nhóm', 80, 4, 0, 3, 0), ('CSO', 'TaxCode', 'TaxCode', N'Mã số thuế', 100, 4, 0, 4, 0), ('CSO', 'Address1', 'Address1', N'Địa chỉ', 250, 4, 0, 5, 0), ('CSO', 'StaffID', 'StaffID', N'Nhân viên phụ trách', 110, 4, 6, 6, 1), ('CSO', 'PaymentID', 'PaymentID', N'Điều khoản thanh toán', 110, 4, 6, 7, 1),
+('CSN', 'FItemID', 'FItemID', N'Mã sản phẩm', 110, 4, 0, 1, 0), ('CSN', 'ItemName1', 'ItemName1', N'Tên sản phẩm', 220, 4, 0, 2, 0), ('CSN', 'FColorID', 'FColorID', N'Màu', 70, 4, 0, 3, 0), ('CSN', 'FSizeID', 'FSizeID', N'Size', 70, 4, 0, 4, 0), ('CSN', 'VerID', 'VerID', N'Phiên bản', 80, 4, 0, 5, 0), ('CSN', 'VerDate1', 'VerDate1', N'Ngày áp dụng', 90, 3, 0, 6, 0), ('CSN', 'iLine', 'iLine', N'Số dòng', 60, 1, 0, 7, 0), ('CSN', 'Memo1', 'Memo1', N'Diễn giải', 200, 4, 0, 8, 0),
+('CSDGCL', 'MenuID', 'MenuID', N'Mã danh mục', 90, 4, 0, 1, 0), ('CSDGCL', 'MenuName', 'MenuName', N'Tên danh mục', 220, 4, 0, 2, 0), ('CSDGCL', 'TableName', 'TableName', N'Bảng dữ liệu', 250, 4, 0, 3, 0), ('CSDGCL', 'ResultText', 'ResultText', N'Kết quả', 150, 4, 0, 4, 0),
+('CSDGHT', 'MenuID', 'MenuID', N'Mã dữ liệu', 90, 4, 0, 1, 0), ('CSDGHT', 'MenuName', 'MenuName', N'Tên dữ liệu', 220, 4, 0, 2, 0), ('CSDGHT', 'TableName', 'TableName', N'Bảng dữ liệu', 250, 4, 0, 3, 0), ('CSDGHT', 'ResultText', 'ResultText', N'Kết quả', 150, 4, 0, 4, 0),
+('CSDGAT', 'TransID', 'TransID', N'Nghiệp vụ', 70, 4, 0, 1, 0), ('CSDGAT', 'DocumentID', 'DocumentID', N'Số chứng từ', 110, 4, 0, 2, 0), ('CSDGAT', 'DocumentDate', 'DocumentDate', N'Ngày chứng từ', 90, 3, 0, 3, 0), ('CSDGAT', 'Memo1', 'Memo1', N'Diễn giải', 250, 4, 0, 4, 0), ('CSDGAT', 'ObjectID', 'ObjectID', N'Đối tượng', 90, 4, 0, 5, 0), ('CSDGAT', 'BranchID', 'BranchID', N'Đơn vị', 70, 4, 0, 6, 0), ('CSDGAT', 'iData', 'iData', N'Lớp', 50, 1, 0, 7, 0), ('CSDGAT', 'ResultText', 'ResultText', N'Kết quả', 150, 4, 0, 8, 0),
+('CSDGOT', 'TransID', 'TransID', N'Nghiệp vụ', 70, 4, 0, 1, 0), ('CSDGOT', 'MRowID', 'MRowID', N'Mã chứng từ', 110, 4, 0, 2, 0), ('CSDGOT', 'DocumentDate', 'DocumentDate', N'Ngày chứng từ', 90, 3, 0, 3, 0), ('CSDGOT', 'Memo1', 'Memo1', N'Diễn giải', 250, 4, 0, 4, 0), ('CSDGOT', 'BranchID', 'BranchID', N'Đơn vị', 70, 4, 0, 5, 0), ('CSDGOT', 'TableName', 'TableName', N'Bảng dữ liệu', 140, 4, 0, 6, 0), ('CSDGOT', 'ResultText', 'ResultText', N'Kết quả', 150, 4, 0, 7, 0),
+('CSDGHR', 'EmpID', 'EmpID', N'Mã nhân viên', 100, 4, 0, 1, 0), ('CSDGHR', 'EmpName', 'EmpName', N'Họ tên', 200, 4, 0, 2, 0), ('CSDGHR', 'EnterDate', 'EnterDate', N'Ngày vào', 90, 3, 0, 3, 0), ('CSDGHR', 'JoinDate', 'JoinDate', N'Ngày chính thức', 90, 3, 0, 4, 0), ('CSDGHR', 'IDCard', 'IDCard', N'CMND/CCCD', 110, 4, 0, 5, 0), ('CSDGHR', 'ResultText', 'ResultText', N'Kết quả', 150, 4, 0, 6, 0);
