@@ -31,7 +31,7 @@ END //
 -- The rows s of table TableName in data set DataID that meet Cond.
 CREATE PROCEDURE CS_spDataGet(IN DataID VARCHAR(10), IN TableName VARCHAR(64), IN Cond VARCHAR(2000), IN Para VARCHAR(50))
 BEGIN
-    SET @CS_sql = CONCAT('SELECT s.*, '''' AS ResultText, 0 AS IsError FROM `', CS_fnDataBase(DataID), '`.`', TableName, '` s WHERE ', Cond);
+    SET @CS_sql = CONCAT('SELECT s.*, CAST('''' AS CHAR(250)) AS ResultText, 0 AS IsError FROM `', CS_fnDataBase(DataID), '`.`', TableName, '` s WHERE ', Cond);
     CALL CS_spExec(Para);
 END //
 

@@ -55,7 +55,7 @@ END //
 CREATE PROCEDURE CS_spTransferCL_List(IN StepID VARCHAR(10))
 BEGIN
     SELECT l.MenuID, IFNULL(MAX(m.MenuName1), '') AS MenuName, GROUP_CONCAT(l.TableName ORDER BY l.iOrder SEPARATOR ', ') AS TableName,
-           '' AS ResultText, 0 AS IsError
+           CAST('' AS CHAR(250)) AS ResultText, 0 AS IsError
       FROM CS_tblTransferList l LEFT JOIN AD_tblMenuList m ON m.MenuID = l.MenuID
      WHERE l.StepID = StepID
      GROUP BY l.MenuID ORDER BY MIN(l.iOrder);
@@ -83,7 +83,7 @@ END //
 CREATE PROCEDURE CS_spTransferAT_Get(IN DataID VARCHAR(10), IN Date1 DATE, IN Date2 DATE, IN iData TINYINT, IN IsOnlyAT BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
     SET @CS_sql = CONCAT('SELECT s.TransID, s.MRowID, s.DocumentID, s.DocumentDate, s.Memo1, s.ObjectID, s.BranchID, s.iData, s.SysID, ',
-        ''''' AS ResultText, 0 AS IsError FROM `', CS_fnDataBase(DataID), '`.GA_tblEntry s ',
+        'CAST('''' AS CHAR(250)) AS ResultText, 0 AS IsError FROM `', CS_fnDataBase(DataID), '`.GA_tblEntry s ',
         'WHERE s.DocumentDate BETWEEN ? AND ? AND s.iData <= ? AND (? OR s.SysID = '''') ',
         'AND NOT EXISTS (SELECT 1 FROM GA_tblEntry t WHERE t.MRowID = s.MRowID) ORDER BY s.DocumentDate, s.TransID, s.MRowID');
     SET @CS_d1 = Date1, @CS_d2 = Date2, @CS_i = IFNULL(iData, 2), @CS_o = IFNULL(IsOnlyAT, 0);
@@ -101,7 +101,7 @@ BEGIN
     DECLARE db VARCHAR(64) DEFAULT CS_fnDataBase(DataID);
     SET SESSION group_concat_max_len = 65535;
     SELECT GROUP_CONCAT(CONCAT('SELECT s.TransID, s.MRowID, s.`', l.DateName, '` AS DocumentDate, s.Memo1, s.BranchID, ''', l.TableName,
-               ''' AS TableName, '''' AS ResultText, 0 AS IsError FROM `', db, '`.`', l.TableName, '` s WHERE NOT EXISTS (SELECT 1 FROM `',
+               ''' AS TableName, CAST('''' AS CHAR(250)) AS ResultText, 0 AS IsError FROM `', db, '`.`', l.TableName, '` s WHERE NOT EXISTS (SELECT 1 FROM `',
                l.TableName, '` t WHERE t.MRowID = s.MRowID)') ORDER BY l.iOrder SEPARATOR ' UNION ALL ')
       INTO @CS_sql FROM CS_tblTransferList l WHERE l.StepID = 'OT' AND l.IsMaster = 1;
     SET @CS_sql = CONCAT('SELECT u.* FROM (', @CS_sql, ') u ORDER BY u.DocumentDate, u.TransID, u.MRowID');

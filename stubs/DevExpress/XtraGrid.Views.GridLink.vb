@@ -324,6 +324,8 @@ Namespace DevExpress.XtraGrid.Views.Base
                 Next
             End If
             If dc Is Nothing Then Return
+            ' Moving the focus leaves the ticked rows of a check-box selection as they are.
+            If CheckSelector Then ReadSelectionFromGrid()
             m_syncing = True
             Try
                 If g.CurrentCell Is Nothing OrElse g.CurrentCell.RowIndex <> m_focused OrElse g.CurrentCell.ColumnIndex <> dc.Index Then g.CurrentCell = g(dc.Index, m_focused)
@@ -331,6 +333,7 @@ Namespace DevExpress.XtraGrid.Views.Base
             Finally
                 m_syncing = False
             End Try
+            If CheckSelector Then PushSelectionToGrid()
         End Sub
 
         ' Enter: the view's KeyDown first; unless a handler moved the focus or handled it, the next column (or the next row).
