@@ -211,6 +211,19 @@ Public Class CSTests
                                                   End Sub, Sub() Session.Press(flow, "btnERP2"))
         Assert.Equal({"Chi phí nguồn"}, Rows("SELECT CostName1 FROM CL_tblCostList WHERE CostID = 'TCSC'"))
 
+        For Each t In Rows("SELECT TableName FROM CS_tblTransferList WHERE StepID = 'OT'")
+            Exec("CREATE TABLE IF NOT EXISTS `" & Src & "`." & t & " LIKE " & t)
+        Next
+        Source("PM_tblOrder", "MRowID", "(MRowID, TransID, OrderDate, Memo1) VALUES ('TCSPO', 'PMO', '" & day & "', 'Đơn mua nguồn')", "TCSPO")
+        Exec("DELETE FROM PM_tblOrderItem WHERE MRowID = 'TCSPO'")
+        OnDialog(Of Welvotro.CS.CS_frmTransferOT)(Sub(f)
+                                                      Session.Press(f, "btnPrint")
+                                                      Dim list = Grid(f, "dgvList")
+                                                      list.SelectRow(RowOf(list, "MRowID", "TCSPO"))
+                                                      Assert.Equal("Dữ liệu đã chuyển thành công.", Run(f, "btnGrid"))
+                                                  End Sub, Sub() Session.Press(flow, "btnERP3"))
+        Assert.Equal({"Đơn mua nguồn"}, Rows("SELECT Memo1 FROM PM_tblOrder WHERE MRowID = 'TCSPO'"))
+
         OnDialog(Of Welvotro.CS.CS_frmTransferAT)(Sub(f)
                                                       Session.Press(f, "btnPrint")
                                                       Dim list = Grid(f, "dgvList")
@@ -234,6 +247,45 @@ Public Class CSTests
 
         Session.Press(flow, "btnERP9")
         Assert.Equal({"0"}, Rows("SELECT IsDisable + 0 FROM CS_tblTransferLock"))
+        flow.Close()
+    End Sub
+
+    ' The HRM side: an employee moved with his job rows, then the period's pay sheet; the same period's sheet is refused a second time.
+    <Fact>
+    Public Sub TransferFlowMovesEmployeesAndThePeriodsPayOnce()
+        DataSet()
+        Dim flow = Session.Open("CSDG")
+        Session.Enter(flow, "cmbDataID", "TCS")
+        Dim period = Session.Find(Of Welvotro.AP.AP_PeriodDate)(flow, "AP_PeriodDate1").PeriodID
+        For Each t In Rows("SELECT TableName FROM CS_tblTransferList WHERE StepID IN ('HR', 'HT')")
+            Exec("CREATE TABLE IF NOT EXISTS `" & Src & "`." & t & " LIKE " & t)
+        Next
+        Source("HR_tblEmpList", "EmpRowID", "(EmpRowID, EmpID, EmpName) VALUES ('TCSEMP', 'NV01', 'Nguyễn Văn A')", "TCSEMP")
+        Source("HR_tblEmpJob", "EmpRowID", "(EmpRowID, DepartID) VALUES ('TCSEMP', 'TCSJ1')", "TCSEMP")
+        Source("HA_tblPayment", "MRowID", "(MRowID, PeriodID, Memo1) VALUES ('TCSPAY', '" & period & "', 'Lương tháng')", "TCSPAY")
+        Exec("DELETE FROM HA_tblPaymentDetail WHERE MRowID = 'TCSPAY'")
+        Exec("DELETE FROM `" & Src & "`.HA_tblPaymentDetail WHERE MRowID = 'TCSPAY'")
+        Exec("INSERT INTO `" & Src & "`.HA_tblPaymentDetail (MRowID, EmpRowID, PayAmt) VALUES ('TCSPAY', 'TCSEMP', 5000000)")
+
+        Session.Press(flow, "btnHRM1")
+        OnDialog(Of Welvotro.CS.CS_frmTransferHR)(Sub(f)
+                                                      Session.Press(f, "btnPrint")
+                                                      Dim list = Grid(f, "dgvList")
+                                                      list.SelectRow(RowOf(list, "EmpRowID", "TCSEMP"))
+                                                      Assert.Equal("Dữ liệu đã chuyển thành công.", Run(f, "btnGrid"))
+                                                  End Sub, Sub() Session.Press(flow, "btnHRM3"))
+        Assert.Equal({"NV01 TCSJ1"}, Rows("SELECT CONCAT(e.EmpID, ' ', j.DepartID) FROM HR_tblEmpList e JOIN HR_tblEmpJob j ON j.EmpRowID = e.EmpRowID WHERE e.EmpRowID = 'TCSEMP'"))
+
+        For Each result In {"Chuyển thành công.", "Chuyển gặp lỗi"}
+            OnDialog(Of Welvotro.CS.CS_frmTransferHT)(Sub(f)
+                                                          Dim list = Grid(f, "dgvList")
+                                                          Assert.Equal("HAP", CStr(list.GetRowCellValue(0, "MenuID")))
+                                                          Assert.Equal("Đã thực hiện xong.", Run(f, "btnPrint"))
+                                                          Assert.Equal(result, CStr(list.GetRowCellValue(0, "ResultText")))
+                                                      End Sub, Sub() Session.Press(flow, "btnHRM4"))
+        Next
+        Assert.Equal({"5000000.00"}, Rows("SELECT CAST(d.PayAmt AS CHAR) FROM HA_tblPaymentDetail d WHERE d.MRowID = 'TCSPAY'"))
+        Session.Press(flow, "btnHRM7")
         flow.Close()
     End Sub
 End Class
