@@ -182,7 +182,7 @@ Public Class CSTests
         screen.Close()
     End Sub
 
-    ' The flow opened, its lock taken, the catalogs and the period's journal entries moved, the entries' layer changed, deleted again.
+    ' The flow opened, its lock taken, the catalogs, a document and the period's own journal entries (not those of other parts' documents) moved, the entries' layer changed, deleted again.
     <Fact>
     Public Sub TransferFlowMovesCatalogsAndEntriesAndDeletesThem()
         DataSet()
@@ -197,7 +197,8 @@ Public Class CSTests
         Session.Enter(flow, "cmbDataID", "TCS")
         Dim day = Session.Find(Of Welvotro.AP.AP_PeriodDate)(flow, "AP_PeriodDate1").Date1.ToString("yyyy-MM-dd")
         Source("GA_tblEntry", "MRowID", "(MRowID, DocumentID, DocumentDate, TransID, iData, Memo1) VALUES ('TCSE1', 'PK01', '" & day & "', 'GJ', 2, 'Bút toán nguồn'), " &
-               "('TCSE2', 'PK02', '" & day & "' - INTERVAL 400 DAY, 'GJ', 2, 'Ngoài kỳ')", "TCSE1", "TCSE2")
+               "('TCSE2', 'PK02', '" & day & "' - INTERVAL 400 DAY, 'GJ', 2, 'Ngoài kỳ'), ('TCSE3', 'PK03', '" & day & "', 'SI', 2, 'Của hóa đơn')", "TCSE1", "TCSE2", "TCSE3")
+        Exec("UPDATE `" & Src & "`.GA_tblEntry SET SysID = 'SM' WHERE MRowID = 'TCSE3'")
         Exec("DELETE FROM GA_tblEntryDetail WHERE MRowID = 'TCSE1'")
         Exec("DELETE FROM `" & Src & "`.GA_tblEntryDetail WHERE MRowID = 'TCSE1'")
         Exec("INSERT INTO `" & Src & "`.GA_tblEntryDetail (MRowID, AccountID, Debit) VALUES ('TCSE1', 'TCS152', 1000)")
