@@ -34,7 +34,13 @@ CREATE TABLE AD_tblPeriodList (
     PeriodName VARCHAR(100) NOT NULL DEFAULT '',
     Date1      DATE         NOT NULL,
     Date2      DATE         NOT NULL,
-    iPeriodic  TINYINT UNSIGNED NOT NULL DEFAULT 1
+    iPeriodic  TINYINT UNSIGNED NOT NULL DEFAULT 1,
+    WorkDay1   DECIMAL(5,1) NOT NULL DEFAULT 0,
+    WorkDay2   DECIMAL(5,1) NOT NULL DEFAULT 0,
+    WorkDay3   DECIMAL(5,1) NOT NULL DEFAULT 0,
+    WorkDay4   DECIMAL(5,1) NOT NULL DEFAULT 0,
+    WorkDay5   DECIMAL(5,1) NOT NULL DEFAULT 0,
+    WorkDay6   DECIMAL(5,1) NOT NULL DEFAULT 0
 );
 
 DELIMITER //
@@ -100,6 +106,16 @@ BEGIN
       FROM AD_tblPeriodList p
      WHERE (IFNULL(iPeriodic, 0) = 0 OR p.iPeriodic = iPeriodic) AND (IFNULL(iRange, 0) = 0 OR YEAR(p.Date1) >= YEAR(CURDATE()) - iRange)
      ORDER BY p.PeriodID;
+END //
+
+-- The period's working days under each of the six day-off rules (HT_frmPeriodList).
+CREATE PROCEDURE AD_spPeriodList_HT(IN PeriodID VARCHAR(10), IN WorkDay1 DECIMAL(5,1), IN WorkDay2 DECIMAL(5,1), IN WorkDay3 DECIMAL(5,1),
+    IN WorkDay4 DECIMAL(5,1), IN WorkDay5 DECIMAL(5,1), IN WorkDay6 DECIMAL(5,1))
+BEGIN
+    UPDATE AD_tblPeriodList p
+       SET p.WorkDay1 = IFNULL(WorkDay1, 0), p.WorkDay2 = IFNULL(WorkDay2, 0), p.WorkDay3 = IFNULL(WorkDay3, 0),
+           p.WorkDay4 = IFNULL(WorkDay4, 0), p.WorkDay5 = IFNULL(WorkDay5, 0), p.WorkDay6 = IFNULL(WorkDay6, 0)
+     WHERE p.PeriodID = PeriodID;
 END //
 
 DELIMITER ;

@@ -544,4 +544,29 @@ BEGIN
     CALL CL_spImport('CL_tblSignal', 'SignalID', CreatorID, OutputName);
 END //
 
+-- A store that keeps no stock by place (IsLocal off) has its lines' places cleared, in every table that holds both
+-- (CL_frmStoreList); the stock balances are then to be made again.
+CREATE PROCEDURE CL_spStoreLocal_Set(IN StoreID VARCHAR(50))
+BEGIN
+    DECLARE vDone BOOLEAN DEFAULT FALSE;
+    DECLARE vName VARCHAR(64);
+    DECLARE cur CURSOR FOR
+        SELECT c.TABLE_NAME FROM information_schema.COLUMNS c
+          JOIN information_schema.TABLES t ON t.TABLE_SCHEMA = c.TABLE_SCHEMA AND t.TABLE_NAME = c.TABLE_NAME AND t.TABLE_TYPE = 'BASE TABLE'
+         WHERE c.TABLE_SCHEMA = DATABASE() AND c.TABLE_NAME LIKE '%!_tbl%' ESCAPE '!' AND c.COLUMN_NAME IN ('StoreID', 'LocalID')
+         GROUP BY c.TABLE_NAME HAVING COUNT(*) = 2;
+    DECLARE CONTINUE HANDLER FOR NOT FOUND SET vDone = TRUE;
+    SET @CL_store = StoreID;
+    IF EXISTS (SELECT 1 FROM CL_tblStoreList s WHERE s.StoreID = StoreID AND s.IsLocal = 0) THEN
+        OPEN cur;
+        tables: LOOP
+            FETCH cur INTO vName;
+            IF vDone THEN LEAVE tables; END IF;
+            SET @CL_sql = CONCAT('UPDATE `', REPLACE(vName, '`', '``'), '` d SET d.LocalID = '''' WHERE d.StoreID = ? AND d.LocalID <> ''''');
+            PREPARE CL_stmt FROM @CL_sql; EXECUTE CL_stmt USING @CL_store; DEALLOCATE PREPARE CL_stmt;
+        END LOOP;
+        CLOSE cur;
+    END IF;
+END //
+
 DELIMITER ;

@@ -264,4 +264,15 @@ BEGIN
     PREPARE CL_stmt FROM @CL_sql; EXECUTE CL_stmt; DEALLOCATE PREPARE CL_stmt;
 END //
 
+-- A job for each numbered sales order that has none (JobID: the order's number, SOMRowID: the order); returns the job list.
+CREATE PROCEDURE CL_spJobList_SO(IN CreatorID VARCHAR(20))
+BEGIN
+    INSERT INTO CL_tblJobList (JobID, JobName1, JobName2, SOMRowID, CreatorID)
+    SELECT o.OrderID, IF(MIN(o.Memo1) <> '', MIN(o.Memo1), IFNULL(MIN(b.ObjectName1), '')), MIN(o.Memo2), MIN(o.MRowID), IFNULL(CreatorID, '')
+      FROM SM_tblOrder o LEFT JOIN CL_tblObjectList b ON b.ObjectID = o.ObjectID
+     WHERE o.OrderID <> '' AND NOT EXISTS (SELECT 1 FROM CL_tblJobList j WHERE j.JobID = o.OrderID OR j.SOMRowID = o.MRowID)
+     GROUP BY o.OrderID;
+    SELECT t.* FROM CL_tblJobList t ORDER BY t.JobID;
+END //
+
 DELIMITER ;

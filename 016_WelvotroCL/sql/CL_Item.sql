@@ -720,4 +720,66 @@ BEGIN
      WHERE i.Barcode = Barcode AND IFNULL(Barcode, '') <> '' AND i.ItemID <> ItemID;
 END //
 
+-- The item's quantity in unit n (2, 3) made again from unit 1 on every table's lines (CL_frmItemList: Qty2, Qty3), as the
+-- entry screens make it (AP_QtyCalc): QtyUM1 times Factor1 (unit 2) or Factor3 (unit 3), an unset factor counting as 1,
+-- rounded to the unit's decimals.
+CREATE PROCEDURE CL_spItemList_QtyUM(IN ItemID VARCHAR(50), IN n TINYINT)
+BEGIN
+    DECLARE vDone BOOLEAN DEFAULT FALSE;
+    DECLARE vName VARCHAR(64);
+    DECLARE cur CURSOR FOR
+        SELECT c.TABLE_NAME FROM information_schema.COLUMNS c
+          JOIN information_schema.TABLES t ON t.TABLE_SCHEMA = c.TABLE_SCHEMA AND t.TABLE_NAME = c.TABLE_NAME AND t.TABLE_TYPE = 'BASE TABLE'
+         WHERE c.TABLE_SCHEMA = DATABASE() AND c.TABLE_NAME LIKE '%!_tbl%' ESCAPE '!' AND c.COLUMN_NAME IN ('ItemID', 'QtyUM1', CONCAT('QtyUM', n))
+         GROUP BY c.TABLE_NAME HAVING COUNT(*) = 3;
+    DECLARE CONTINUE HANDLER FOR NOT FOUND SET vDone = TRUE;
+    SET @CL_item = ItemID;
+    OPEN cur;
+    tables: LOOP
+        FETCH cur INTO vName;
+        IF vDone THEN LEAVE tables; END IF;
+        SET @CL_sql = CONCAT('UPDATE `', REPLACE(vName, '`', '``'), '` d JOIN CL_tblItemList i ON i.ItemID = d.ItemID ',
+                             'SET d.QtyUM', n, ' = ROUND(d.QtyUM1 * IF(i.Factor', n * 2 - 3, ' = 0, 1, i.Factor', n * 2 - 3, '), i.iDecUM', n, ') ',
+                             'WHERE d.ItemID = ?');
+        PREPARE CL_stmt FROM @CL_sql; EXECUTE CL_stmt USING @CL_item; DEALLOCATE PREPARE CL_stmt;
+    END LOOP;
+    CLOSE cur;
+END //
+
+CREATE PROCEDURE CL_spItemList_Qty2(IN ItemID VARCHAR(50))
+BEGIN
+    CALL CL_spItemList_QtyUM(ItemID, 2);
+END //
+
+CREATE PROCEDURE CL_spItemList_Qty3(IN ItemID VARCHAR(50))
+BEGIN
+    CALL CL_spItemList_QtyUM(ItemID, 3);
+END //
+
+-- The lots that the lines of the item (every item while ItemID is empty) name and the lot list lacks, added under their
+-- own code (CS_frmItemList, after the items are taken over).
+CREATE PROCEDURE CL_spItemLot_Add(IN ItemID VARCHAR(50))
+BEGIN
+    DECLARE vDone BOOLEAN DEFAULT FALSE;
+    DECLARE vName VARCHAR(64);
+    DECLARE cur CURSOR FOR
+        SELECT c.TABLE_NAME FROM information_schema.COLUMNS c
+          JOIN information_schema.TABLES t ON t.TABLE_SCHEMA = c.TABLE_SCHEMA AND t.TABLE_NAME = c.TABLE_NAME AND t.TABLE_TYPE = 'BASE TABLE'
+         WHERE c.TABLE_SCHEMA = DATABASE() AND c.TABLE_NAME LIKE '%!_tbl%' ESCAPE '!' AND c.TABLE_NAME <> 'CL_tblItemLot'
+           AND c.COLUMN_NAME IN ('ItemID', 'LotID')
+         GROUP BY c.TABLE_NAME HAVING COUNT(*) = 2;
+    DECLARE CONTINUE HANDLER FOR NOT FOUND SET vDone = TRUE;
+    SET @CL_item = IFNULL(ItemID, '');
+    OPEN cur;
+    tables: LOOP
+        FETCH cur INTO vName;
+        IF vDone THEN LEAVE tables; END IF;
+        SET @CL_sql = CONCAT('INSERT INTO CL_tblItemLot (LotID, LotNo, ItemID) SELECT d.LotID, d.LotID, MIN(d.ItemID) FROM `',
+                             REPLACE(vName, '`', '``'), '` d WHERE d.LotID <> '''' AND (? = '''' OR d.ItemID = ?) ',
+                             'AND NOT EXISTS (SELECT 1 FROM CL_tblItemLot l WHERE l.LotID = d.LotID) GROUP BY d.LotID');
+        PREPARE CL_stmt FROM @CL_sql; EXECUTE CL_stmt USING @CL_item, @CL_item; DEALLOCATE PREPARE CL_stmt;
+    END LOOP;
+    CLOSE cur;
+END //
+
 DELIMITER ;
