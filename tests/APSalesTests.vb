@@ -196,4 +196,20 @@ Public Class APSalesTests
         Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
         Assert.Equal({Item & " 4"}, Enumerable.Range(0, lines.RowCount).Select(Function(r) CStr(lines.GetRowCellValue(r, "ItemID")) & " " & CDec(lines.GetRowCellValue(r, "QtyUM1")).ToString("0.##")).Where(Function(l) Not l.StartsWith(" ")).ToArray())
     End Sub
+
+    ' A new order saved without a number gets the next one on its rule once saved (SM_frmOrder's worker runs ListEntrySet).
+    <Fact>
+    Public Sub Order_SavedWithoutANumberGetsTheNextOne()
+        Clear()
+        Exec("INSERT INTO SM_tblOrder (MRowID, OrderID, ObjectID, TransID) VALUES ('T9MSET', '', '" & Customer & "', 'SO')")
+        Dim order As New Welvotro.SM.SM_clsOrder
+        order.Trans.DataGet("SO")
+        order.Trans.IsAuto = True
+        order.Code.FixedID = "T9MSET-"
+        order.ListLoad(" WHERE (S.MRowID='T9MSET')")
+        order.ListEntrySet()
+        Assert.Equal("T9MSET-0001", order.ListPosition()("OrderID"))
+        Assert.Equal({"T9MSET-0001"}, Rows("SELECT OrderID FROM SM_tblOrder WHERE MRowID = 'T9MSET'"))
+    End Sub
+
 End Class

@@ -418,4 +418,26 @@ Public Class APTests
         Assert.Equal({"Khách lẻ"}, shown)
     End Sub
 
+    <Fact>
+    Public Sub DataList_BacksUpTheCustomersDatabaseIntoItsFolder()
+        Dim folder = IO.Path.Combine(IO.Path.GetTempPath(), "APBAK" & Now.Ticks)
+        IO.Directory.CreateDirectory(folder)
+        Process.Start("chmod", "777 " & folder).WaitForExit()   ' the database server writes the file
+        Exec("DELETE FROM MRP_tblCnn WHERE CustomerID = 'SVR1'")
+        Try
+            Dim screen = Session.Open("CNN")
+            Session.Press(screen, "btnAdd")
+            Session.Enter(screen, "txtCustomerID", "SVR1")
+            Session.Enter(screen, "txtSqlData", "welvotro")
+            Session.Enter(screen, "txtBakFolder", folder)
+            Session.Press(screen, "btnSave")
+            Session.Press(screen, "btnBackup")
+            Dim bak = IO.Directory.GetFiles(folder, "*.Bak").Single()
+            Assert.StartsWith(JS_SVR.Svr.DataName & "_" & Today.ToString("yyyyMMdd"), IO.Path.GetFileName(bak))
+            Assert.Contains("INSERT INTO `MRP_tblCnn` VALUES ('SVR1'", IO.File.ReadAllText(bak))
+        Finally
+            IO.Directory.Delete(folder, True)
+        End Try
+    End Sub
+
 End Class

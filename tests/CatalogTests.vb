@@ -490,4 +490,79 @@ Public Class CatalogTests
         Assert.Equal(3, CInt(parts.GetRowCellValue(1, "AutoType")))
     End Sub
 
+    Private Shared Function Lines(sql As String) As String()
+        With JS_SVR
+            .SqlCmdType = CommandType.Text
+            .SqlText = sql
+            .SqlParaClear()
+            Return .ReturnDataTable().Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray()
+        End With
+    End Function
+
+    ''' <summary>Opens the catalog on the row of key (found through the find bar where the screen asks for one).</summary>
+    Private Shared Function OpenOn(code As String, keyField As String, key As String) As Form
+        Dim screen = Session.Open(code)
+        Dim findBar = Session.Find(Of JS_FindBar)(screen, "JS_FindBar1")
+        If findBar.IsLockNoneFind Then
+            Session.Find(Of GridView)(findBar, "dgvList").SetRowCellValue(0, "DataValue", key)
+            Session.Press(findBar, "btnFind")
+        End If
+        Dim grid = ListGrid(screen)
+        grid.FocusedRowHandle = RowOf(grid, keyField, key)
+        Application.DoEvents()
+        Return screen
+    End Function
+
+    <Fact>
+    Public Sub ItemList_MakesTheLinesQuantitiesInUnitsTwoAndThreeAgain()
+        Parents()
+        Exec("UPDATE CL_tblItemList SET Factor1 = 2.5, Factor3 = 0.333, iDecUM2 = 2, iDecUM3 = 1 WHERE ItemID = 'T9I0'")
+        Exec("INSERT INTO IM_tblEntryItem (RowID, MRowID, ItemID, QtyUM1) VALUES ('T9QTY', 'T9QTY', 'T9I0', 10)")
+        Try
+            Using Session.Answer(DialogResult.OK)
+                Dim screen = OpenOn("CLI", "ItemID", "T9I0")
+                Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabList").SelectedTabPage = Session.Find(Of DevExpress.XtraTab.XtraTabPage)(screen, "pageItem")
+                Session.Press(screen, "btnQtyUM2")
+                Session.Press(screen, "btnQtyUM3")
+            End Using
+            Assert.Equal({"25.00|3.30"}, Lines("SELECT CONCAT(ROUND(QtyUM2, 2), '|', ROUND(QtyUM3, 2)) FROM IM_tblEntryItem WHERE RowID = 'T9QTY'"))
+        Finally
+            Exec("DELETE FROM IM_tblEntryItem WHERE RowID = 'T9QTY'")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub StoreList_ClearsTheLinesPlacesOnlyWhenTheStoreKeepsNone()
+        Parents()
+        Exec("INSERT INTO IM_tblEntryItem (RowID, MRowID, ItemID, StoreID, LocalID) VALUES ('T9LOC', 'T9LOC', 'T9I0', 'T9K1', 'T9L')")
+        Try
+            For Each isLocal In {1, 0}
+                Exec("UPDATE CL_tblStoreList SET IsLocal = " & isLocal & " WHERE StoreID = 'T9K1'")
+                Using Session.Answer(DialogResult.OK)
+                    Session.Press(OpenOn("CLS", "StoreID", "T9K1"), "btnLocal")
+                End Using
+                Assert.Equal({If(isLocal = 1, "T9L", "")}, Lines("SELECT LocalID FROM IM_tblEntryItem WHERE RowID = 'T9LOC'"))
+            Next
+        Finally
+            Exec("DELETE FROM IM_tblEntryItem WHERE RowID = 'T9LOC'")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub JobList_MakesAJobForEachNumberedSalesOrder()
+        Exec("DELETE FROM CL_tblJobList WHERE JobID = 'T9SO-01'")
+        Exec("DELETE FROM SM_tblOrder WHERE MRowID IN ('T9JSO1', 'T9JSO2')")
+        Exec("INSERT INTO SM_tblOrder (MRowID, OrderID, Memo1) VALUES ('T9JSO1', 'T9SO-01', 'Đơn hàng thử'), ('T9JSO2', '', 'Đơn chưa số')")
+        Try
+            Dim screen = Session.Open("CLJ")
+            Dim group = Session.Find(Of JS_GroupControl)(screen, "grbList")
+            group.PerformCustomButtonClick(group.CustomHeaderButtons.Cast(Of DevExpress.XtraEditors.ButtonPanel.IBaseButton).First(Function(b) "SO".Equals(b.Properties.Tag)))
+            Dim grid = ListGrid(screen)
+            Assert.Equal("Đơn hàng thử", grid.GetRowCellValue(RowOf(grid, "JobID", "T9SO-01"), "JobName1"))
+            Assert.Equal({"T9JSO1"}, Lines("SELECT SOMRowID FROM CL_tblJobList WHERE SOMRowID LIKE 'T9JSO%'"))
+        Finally
+            Exec("DELETE FROM SM_tblOrder WHERE MRowID IN ('T9JSO1', 'T9JSO2')")
+        End Try
+    End Sub
+
 End Class
