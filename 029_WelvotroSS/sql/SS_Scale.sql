@@ -81,7 +81,7 @@ END //
 CREATE PROCEDURE SS_spItemScale_Get(IN TransIV VARCHAR(10), IN ObjectID1 VARCHAR(50), IN ObjectID2 VARCHAR(50), IN EntryID VARCHAR(20),
     IN Barcode VARCHAR(50))
 BEGIN
-    SELECT IFNULL(TransIV, '') AS TransID, IFNULL(EntryID, '') AS RdRowID, '' AS ViewI3ID,
+    SELECT '' AS BranchID, IFNULL(TransIV, '') AS TransID, IFNULL(EntryID, '') AS RdRowID, '' AS ViewI3ID,
            IFNULL((SELECT MIN(s.StoreID) FROM CL_tblStoreList s), '') AS StoreID,
            i.ItemID, i.ItemName1, i.UMID1, i.UMID2, i.UMID3, i.IsAbc, i.iDecUM1, i.iDecUM2, i.iDecUM3, i.Factor1, i.Factor3,
            0 AS Factor2M, 0 AS Factor3M, CAST(0 AS DECIMAL(18,4)) AS QtyUM1, CAST(0 AS DECIMAL(18,4)) AS QtyUM2, CAST(0 AS DECIMAL(18,4)) AS QtyUM3
