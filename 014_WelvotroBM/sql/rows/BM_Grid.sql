@@ -76,3 +76,9 @@ INSERT INTO AP_tblFindBar (FindID, DataFind, DataField, DataType, DataCaption1, 
 INSERT INTO AP_tblSystemList (FilterID, CodeID, CodeName1, CodeName2, iRow) VALUES
 ('BMS', 'OS', N'Nhân viên bán hàng', 'Salesman', 1), ('BMS', 'OJ', N'Khách hàng', 'Customer', 2), ('BMS', 'OG', N'Nhóm đối tượng', 'Object group', 3),
 ('BMS', 'IT', N'Hàng hóa', 'Item', 4), ('BMS', 'IG', N'Nhóm hàng', 'Item group', 5), ('BMS', 'ID', N'Hàng hóa (chi tiết)', 'Item detail', 6);
+-- The sales plan report (BM52): period fixed, the plan's line scrolls, unit and value go in their own band.
+INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly) VALUES ('BM52', N'BM:  Kế hoạch bán hàng', 1);
+INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex, IsFixed, IsAllowEdit, IsVisible) VALUES
+('BM52', 'PeriodID', 'PeriodID', N'Kỳ', 70, 4, 0, '', 1, 1, 0, 1), ('BM52', 'BranchID', 'BranchID', N'Đơn vị', 70, 4, 0, '', 2, 0, 0, 1),
+('BM52', 'DetailID', 'DetailID', N'Mã', 100, 4, 0, '', 3, 0, 0, 1), ('BM52', 'DetailName', 'DetailName', N'Tên', 220, 4, 0, '', 4, 0, 0, 1),
+('BM52', 'UMID', 'UMID', N'ĐVT', 60, 4, 0, '', 5, 0, 0, 1), ('BM52', 'BudgetValue', 'BudgetValue', N'Kế hoạch', 120, 2, 0, 'n2', 6, 0, 0, 1);
