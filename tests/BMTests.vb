@@ -1,7 +1,7 @@
 Imports DevExpress.XtraGrid.Views.Grid
 
 ' BM's plans: the sales plan (BMS) entered with its lines, saved and found again on reopening; a second plan of the
-' same branch, period and apply-to code is refused.
+' same branch, period and apply-to code is refused; the sales plan report (BM52) sums the plans' lines.
 <Collection("Program")>
 Public Class BMTests
     Private Shared Sub Exec(sql As String)
@@ -57,5 +57,22 @@ Public Class BMTests
         Assert.Equal(1, lines.RowCount)
         Assert.Equal("Khách thử", lines.GetRowCellValue(0, "DetailName"))
         Assert.Equal("Quý", lines.GetRowCellValue(0, "Remark"))
+    End Sub
+    ' BM52: the customers' plans of the period, two of one customer (1,000,000 and 500,000) in two branches, one of another, and an item
+    ' plan that the apply-to code leaves out; the branches summed, each customer shows once with its plan.
+    <Fact>
+    Public Sub SalesPlanReportSumsTheLines()
+        Exec("DELETE FROM BM_tblSalesDetail") : Exec("DELETE FROM BM_tblSales")
+        Exec("INSERT INTO BM_tblSales (MRowID, BranchID, PeriodID, ApplyID) VALUES ('BMT1', 'CN01', '" & JS_PeriodID & "', 'OJ'), ('BMT2', 'CN02', '" &
+             JS_PeriodID & "', 'OJ'), ('BMT3', 'CN01', '" & JS_PeriodID & "', 'IT')")
+        Exec("INSERT INTO BM_tblSalesDetail (MRowID, DetailID, BudgetAmt) VALUES ('BMT1', 'BMTK', 1000000), ('BMT2', 'BMTK', 500000), ('BMT1', 'BMTL', 70000), ('BMT3', 'BMTK', 9)")
+        Dim screen = Session.Open("BM52")
+        Session.Enter(screen, "cmbApplyID", "OJ")
+        Session.Enter(screen, "cmbPeriodID1", JS_PeriodID)
+        Session.Enter(screen, "cmbPeriodID2", JS_PeriodID)
+        Session.Press(screen, "btnGrid")
+        Dim grid = Session.Find(Of DevExpress.XtraGrid.Views.Grid.GridView)(screen, "dgbGrid")
+        Dim values = String.Join(" ", Enumerable.Range(0, grid.RowCount).Select(Function(i) grid.GetRowCellValue(i, "DetailID") & "=" & CDec(grid.GetRowCellValue(i, "BudgetValue")).ToString("0")))
+        Assert.Equal("BMTK=1500000 BMTL=70000", values)
     End Sub
 End Class

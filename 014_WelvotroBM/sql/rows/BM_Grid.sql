@@ -82,3 +82,11 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('BM52', 'PeriodID', 'PeriodID', N'Kỳ', 70, 4, 0, '', 1, 1, 0, 1), ('BM52', 'BranchID', 'BranchID', N'Đơn vị', 70, 4, 0, '', 2, 0, 0, 1),
 ('BM52', 'DetailID', 'DetailID', N'Mã', 100, 4, 0, '', 3, 0, 0, 1), ('BM52', 'DetailName', 'DetailName', N'Tên', 220, 4, 0, '', 4, 0, 0, 1),
 ('BM52', 'UMID', 'UMID', N'ĐVT', 60, 4, 0, '', 5, 0, 0, 1), ('BM52', 'BudgetValue', 'BudgetValue', N'Kế hoạch', 120, 2, 0, 'n2', 6, 0, 0, 1);
+-- The sales plan against what was done (BM62): plan, implemented and actual values and their differences.
+INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly) VALUES ('BM62', N'BM:  Kế hoạch bán hàng: Thực hiện', 1);
+INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex, IsFixed, IsAllowEdit, IsVisible) VALUES
+('BM62', 'PeriodID', 'PeriodID', N'Kỳ', 70, 4, 0, '', 1, 1, 0, 1), ('BM62', 'BranchID', 'BranchID', N'Đơn vị', 70, 4, 0, '', 2, 0, 0, 1),
+('BM62', 'DetailID', 'DetailID', N'Mã', 100, 4, 0, '', 3, 0, 0, 1), ('BM62', 'DetailName', 'DetailName', N'Tên', 220, 4, 0, '', 4, 0, 0, 1),
+('BM62', 'UMID', 'UMID', N'ĐVT', 60, 4, 0, '', 5, 0, 0, 1), ('BM62', 'BudgetValue', 'BudgetValue', N'Kế hoạch', 120, 2, 0, 'n2', 6, 0, 0, 1),
+('BM62', 'ImplmValue', 'ImplmValue', N'Thực hiện', 120, 2, 0, 'n2', 7, 0, 0, 1), ('BM62', 'ActualValue', 'ActualValue', N'Thực tế', 120, 2, 0, 'n2', 8, 0, 0, 1),
+('BM62', 'ImplmRm', 'ImplmRm', N'Còn lại (thực hiện)', 120, 2, 0, 'n2', 9, 0, 0, 1), ('BM62', 'ActualRm', 'ActualRm', N'Còn lại (thực tế)', 120, 2, 0, 'n2', 10, 0, 0, 1);
