@@ -118,7 +118,9 @@ Public Class HATests
     End Function
 
     Private Shared Function Amounts(grid As GridView) As String
-        Return String.Join(" ", Enumerable.Range(0, grid.RowCount).Select(Function(i) grid.GetRowCellValue(i, "EmpID") & "=" & CDec(grid.GetRowCellValue(i, "PayAmt")).ToString("0")))
+        ' The branch may hold other tests' employees: only this class's (HAT…) are read.
+        Return String.Join(" ", Enumerable.Range(0, grid.RowCount).Where(Function(i) CStr(grid.GetRowCellValue(i, "EmpID")).StartsWith("HAT")).
+                           Select(Function(i) grid.GetRowCellValue(i, "EmpID") & "=" & CDec(grid.GetRowCellValue(i, "PayAmt")).ToString("0")))
     End Function
 
     ' HAS: a shift entered in HT's list shows; its audit code and hours are edited and saved, and come back on reopening,
