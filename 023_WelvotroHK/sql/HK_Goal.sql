@@ -283,3 +283,110 @@ BEGIN
 END //
 
 DELIMITER ;
+
+-- Collected values (HK_clsCollect, HKX1): one sheet a branch, period, class, indicator and date, with a value for each object of the goals that hold the indicator.
+CREATE TABLE HK_tblCollect (
+    MRowID      VARCHAR(20)  NOT NULL PRIMARY KEY,
+    BranchID    VARCHAR(10)  NOT NULL DEFAULT '',
+    Periodic    VARCHAR(10)  NOT NULL DEFAULT 'M',
+    PeriodID    VARCHAR(10)  NOT NULL DEFAULT '',
+    ClassID     VARCHAR(10)  NOT NULL DEFAULT '',
+    Index4ID    VARCHAR(20)  NOT NULL DEFAULT '',
+    ValueDate   DATE         NULL,
+    CreatorID   VARCHAR(20)  NOT NULL DEFAULT '',
+    CreatedDate DATETIME     NOT NULL DEFAULT CURRENT_TIMESTAMP
+);
+
+CREATE TABLE HK_tblCollectObj (
+    RowID     INT           NOT NULL AUTO_INCREMENT PRIMARY KEY,
+    MRowID    VARCHAR(20)   NOT NULL DEFAULT '',
+    SessionID VARCHAR(20)   NOT NULL DEFAULT '',
+    GMRowID   VARCHAR(20)   NOT NULL DEFAULT '',
+    ObjectID  VARCHAR(50)   NOT NULL DEFAULT '',
+    ValueID   VARCHAR(10)   NOT NULL DEFAULT '',
+    ValueX    DECIMAL(18,4) NOT NULL DEFAULT 0,
+    Remark    VARCHAR(250)  NOT NULL DEFAULT '',
+    KEY (MRowID), KEY (SessionID)
+);
+
+DELIMITER //
+
+-- The objects (staff for class CL1, else target groups) of the goals of the branch, class and period that hold the indicator, with the values collected on ValueDate.
+CREATE PROCEDURE HK_spCollect_Load(IN BranchID VARCHAR(10), IN Periodic VARCHAR(10), IN PeriodID VARCHAR(10), IN Index4ID VARCHAR(20),
+    IN ClassID VARCHAR(10), IN ValueDate DATE, IN SessionID VARCHAR(20))
+BEGIN
+    DECLARE vID VARCHAR(20) DEFAULT '';
+    SELECT c.MRowID INTO vID FROM HK_tblCollect c
+     WHERE c.BranchID = IFNULL(BranchID, '') AND c.Periodic = IFNULL(Periodic, '') AND c.PeriodID = IFNULL(PeriodID, '')
+       AND c.ClassID = IFNULL(ClassID, '') AND c.Index4ID = IFNULL(Index4ID, '') AND c.ValueDate <=> ValueDate LIMIT 1;
+    SELECT vID AS MRowID, o.GMRowID, o.ObjectID, o.ObjID, o.ObjName, IFNULL(x.ValueID, '') AS ValueID, IFNULL(v.ValueName1, '') AS ValueName1,
+           IFNULL(x.ValueX, 0) AS ValueX, IFNULL(x.Remark, '') AS Remark
+      FROM (SELECT g.MRowID AS GMRowID, d.EmpRowID AS ObjectID, IFNULL(e.EmpID, '') AS ObjID, IFNULL(e.EmpName, '') AS ObjName
+              FROM HK_tblGoal g JOIN HK_tblGoalEmp d ON d.MRowID = g.MRowID LEFT JOIN HR_tblEmpList e ON e.EmpRowID = d.EmpRowID
+             WHERE g.ClassID = 'CL1' AND g.ClassID = IFNULL(ClassID, '') AND g.BranchID = IFNULL(BranchID, '') AND g.Periodic = IFNULL(Periodic, '')
+               AND g.PeriodID = IFNULL(PeriodID, '') AND EXISTS (SELECT 1 FROM HK_tblGoalIndex4 i WHERE i.MRowID = g.MRowID AND i.Index4ID = IFNULL(Index4ID, ''))
+            UNION ALL
+            SELECT g.MRowID, d.ObjectID, d.ObjectID, IFNULL(ol.ObjectName1, '')
+              FROM HK_tblGoal g JOIN HK_tblGoalObj d ON d.MRowID = g.MRowID LEFT JOIN CL_tblObjectList ol ON ol.ObjectID = d.ObjectID
+             WHERE g.ClassID <> 'CL1' AND g.ClassID = IFNULL(ClassID, '') AND g.BranchID = IFNULL(BranchID, '') AND g.Periodic = IFNULL(Periodic, '')
+               AND g.PeriodID = IFNULL(PeriodID, '') AND EXISTS (SELECT 1 FROM HK_tblGoalIndex4 i WHERE i.MRowID = g.MRowID AND i.Index4ID = IFNULL(Index4ID, ''))) o
+      LEFT JOIN HK_tblCollectObj x ON x.MRowID = vID AND vID <> '' AND x.GMRowID = o.GMRowID AND x.ObjectID = o.ObjectID
+      LEFT JOIN HK_tblIndex4Val v ON v.ValueID = x.ValueID
+     ORDER BY o.ObjID;
+END //
+
+CREATE PROCEDURE HK_spCollectObj_Save(IN SessionID VARCHAR(20), IN GMRowID VARCHAR(20), IN ObjectID VARCHAR(50), IN ValueID VARCHAR(10),
+    IN ValueX DECIMAL(18,4), IN Remark VARCHAR(250))
+BEGIN
+    INSERT INTO HK_tblCollectObj (SessionID, GMRowID, ObjectID, ValueID, ValueX, Remark)
+    VALUES (SessionID, IFNULL(GMRowID, ''), IFNULL(ObjectID, ''), IFNULL(ValueID, ''), IFNULL(ValueX, 0), IFNULL(Remark, ''));
+END //
+
+-- Puts the values staged under SessionID in place of the sheet's old ones (a new sheet gets its key here).
+CREATE PROCEDURE HK_spCollect_Save(IN BranchID VARCHAR(10), IN Periodic VARCHAR(10), IN PeriodID VARCHAR(10), IN Index4ID VARCHAR(20),
+    IN ClassID VARCHAR(10), IN ValueDate DATE, IN CreatorID VARCHAR(20), IN SessionID VARCHAR(20))
+BEGIN
+    DECLARE vID VARCHAR(20) DEFAULT '';
+    SELECT c.MRowID INTO vID FROM HK_tblCollect c
+     WHERE c.BranchID = IFNULL(BranchID, '') AND c.Periodic = IFNULL(Periodic, '') AND c.PeriodID = IFNULL(PeriodID, '')
+       AND c.ClassID = IFNULL(ClassID, '') AND c.Index4ID = IFNULL(Index4ID, '') AND c.ValueDate <=> ValueDate LIMIT 1;
+    IF vID = '' THEN
+        SET vID = LEFT(REPLACE(UUID(), '-', ''), 20);
+        INSERT INTO HK_tblCollect (MRowID, BranchID, Periodic, PeriodID, ClassID, Index4ID, ValueDate, CreatorID)
+        VALUES (vID, IFNULL(BranchID, ''), IFNULL(Periodic, 'M'), IFNULL(PeriodID, ''), IFNULL(ClassID, ''), IFNULL(Index4ID, ''), ValueDate, IFNULL(CreatorID, ''));
+    END IF;
+    DELETE d FROM HK_tblCollectObj d WHERE d.MRowID = vID;
+    UPDATE HK_tblCollectObj d SET d.MRowID = vID, d.SessionID = '' WHERE d.SessionID = SessionID AND d.MRowID = '';
+    SELECT vID AS MRowID, TRUE AS IsReturn;
+END //
+
+CREATE PROCEDURE HK_spCollect_Del(IN BranchID VARCHAR(10), IN Periodic VARCHAR(10), IN PeriodID VARCHAR(10), IN Index4ID VARCHAR(20),
+    IN ClassID VARCHAR(10), IN ValueDate DATE)
+BEGIN
+    DELETE d FROM HK_tblCollectObj d JOIN HK_tblCollect c ON c.MRowID = d.MRowID
+     WHERE c.BranchID = IFNULL(BranchID, '') AND c.Periodic = IFNULL(Periodic, '') AND c.PeriodID = IFNULL(PeriodID, '')
+       AND c.ClassID = IFNULL(ClassID, '') AND c.Index4ID = IFNULL(Index4ID, '') AND c.ValueDate <=> ValueDate;
+    DELETE c FROM HK_tblCollect c
+     WHERE c.BranchID = IFNULL(BranchID, '') AND c.Periodic = IFNULL(Periodic, '') AND c.PeriodID = IFNULL(PeriodID, '')
+       AND c.ClassID = IFNULL(ClassID, '') AND c.Index4ID = IFNULL(Index4ID, '') AND c.ValueDate <=> ValueDate;
+END //
+
+-- The values of the sheet that AP_ImportExcel saved as z<OutputName>_HK_tmpCollectObj (ObjID, ValueX, Remark), matched on the objects that the load lists.
+CREATE PROCEDURE HK_spCollectObj_Imp(IN BranchID VARCHAR(10), IN Periodic VARCHAR(10), IN PeriodID VARCHAR(10), IN Index4ID VARCHAR(20),
+    IN ClassID VARCHAR(10), IN ValueDate DATE, IN OutputName VARCHAR(100))
+BEGIN
+    SET @HK_sql = CONCAT('SELECT '''' AS MRowID, g.MRowID AS GMRowID, IF(g.ClassID = ''CL1'', e.EmpRowID, s.ObjID) AS ObjectID, s.ObjID, ',
+                         'IFNULL(e.EmpName, IFNULL(ol.ObjectName1, '''')) AS ObjName, '''' AS ValueID, '''' AS ValueName1, IFNULL(s.ValueX, 0) AS ValueX, ',
+                         'IFNULL(s.Remark, '''') AS Remark FROM `z', REPLACE(OutputName, '`', ''), '_HK_tmpCollectObj` s ',
+                         'JOIN HK_tblGoal g ON g.ClassID = ? AND g.BranchID = ? AND g.Periodic = ? AND g.PeriodID = ? ',
+                         'LEFT JOIN HR_tblEmpList e ON g.ClassID = ''CL1'' AND e.EmpID = s.ObjID ',
+                         'LEFT JOIN CL_tblObjectList ol ON g.ClassID <> ''CL1'' AND ol.ObjectID = s.ObjID ',
+                         'WHERE EXISTS (SELECT 1 FROM HK_tblGoalEmp d WHERE d.MRowID = g.MRowID AND d.EmpRowID = e.EmpRowID) ',
+                         'OR EXISTS (SELECT 1 FROM HK_tblGoalObj d WHERE d.MRowID = g.MRowID AND d.ObjectID = ol.ObjectID)');
+    SET @HK_c = IFNULL(ClassID, ''), @HK_b = IFNULL(BranchID, ''), @HK_p = IFNULL(Periodic, ''), @HK_i = IFNULL(PeriodID, '');
+    PREPARE HK_stmt FROM @HK_sql;
+    EXECUTE HK_stmt USING @HK_c, @HK_b, @HK_p, @HK_i;
+    DEALLOCATE PREPARE HK_stmt;
+END //
+
+DELIMITER ;

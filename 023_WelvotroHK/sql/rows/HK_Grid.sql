@@ -38,3 +38,9 @@ INSERT INTO AP_tblFindBar (FindID, DataFind, DataField, DataType, DataCaption1, 
 ('HKG1', 'H.PeriodID', 'PeriodID', 4, N'Kỳ', 'Period', 'Like', 1), ('HKG1', 'H.BranchID', 'BranchID', 4, N'Đơn vị', 'Branch', 'Like', 2), ('HKG1', 'H.Memo1', 'Memo1', 4, N'Diễn giải', 'Memo', 'Like', 3),
 ('HKG2', 'H.PeriodID', 'PeriodID', 4, N'Kỳ', 'Period', 'Like', 1), ('HKG2', 'H.BranchID', 'BranchID', 4, N'Đơn vị', 'Branch', 'Like', 2), ('HKG2', 'H.Memo1', 'Memo1', 4, N'Diễn giải', 'Memo', 'Like', 3),
 ('HKR', 'H.PeriodID', 'PeriodID', 4, N'Kỳ', 'Period', 'Like', 1), ('HKR', 'H.BranchID', 'BranchID', 4, N'Đơn vị', 'Branch', 'Like', 2), ('HKR', 'H.Memo1', 'Memo1', 4, N'Diễn giải', 'Memo', 'Like', 3);
+INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly) VALUES ('HKX1', N'HK:  Thu thập kết quả chỉ số', 0);
+INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColFormat, ColIndex, IsSum, IsAllowEdit, IsVisible) VALUES
+('HKX1', 'GMRowID', 'GMRowID', N'Mã mục tiêu', 100, 4, '', 1, 0, 0, 0), ('HKX1', 'ObjID', 'ObjID', N'Mã đối tượng', 90, 4, '', 2, 0, 0, 1),
+('HKX1', 'ObjName', 'ObjName', N'Tên đối tượng', 200, 4, '', 3, 0, 0, 1), ('HKX1', 'ValueID', 'ValueID', N'Mức', 80, 4, '', 4, 0, 1, 1),
+('HKX1', 'ValueName1', 'ValueName1', N'Tên mức', 160, 4, '', 5, 0, 0, 1), ('HKX1', 'ValueX', 'ValueX', N'Giá trị', 90, 2, 'n2', 6, 1, 1, 1),
+('HKX1', 'Remark', 'Remark', N'Ghi chú', 180, 4, '', 7, 0, 1, 1);
