@@ -390,3 +390,68 @@ BEGIN
 END //
 
 DELIMITER ;
+
+DELIMITER //
+
+-- Brings the goal results of the period into its rating sheets: ScoreG1 the staff member's own result, ScoreG2 the result of the sheet's department
+-- (sums of ScoreR4). A department or staff code of '' or '...' takes all.
+CREATE PROCEDURE HK_spRating_Calc(IN SessionID VARCHAR(20), IN DepartID VARCHAR(50), IN Periodic VARCHAR(10), IN PeriodID VARCHAR(10),
+    IN EmpID VARCHAR(50), IN UserID VARCHAR(20))
+BEGIN
+    UPDATE HK_tblRatingDetail d JOIN HK_tblRating r ON r.MRowID = d.MRowID LEFT JOIN HR_tblEmpList e ON e.EmpRowID = d.EmpRowID
+       SET d.ScoreG1 = IFNULL((SELECT SUM(x.ScoreR4) FROM HK_tblResult h JOIN HK_tblResultIndex4 x ON x.MRowID = h.MRowID
+                                WHERE h.ClassID = 'CL1' AND h.ObjectID = d.EmpRowID AND h.Periodic = r.Periodic AND h.PeriodID = r.PeriodID), 0),
+           d.ScoreG2 = IFNULL((SELECT SUM(x.ScoreR4) FROM HK_tblResult h JOIN HK_tblResultIndex4 x ON x.MRowID = h.MRowID
+                                WHERE h.ClassID <> 'CL1' AND h.ObjectID = r.DepartID AND h.Periodic = r.Periodic AND h.PeriodID = r.PeriodID), 0)
+     WHERE r.Periodic = IFNULL(Periodic, r.Periodic) AND r.PeriodID = IFNULL(PeriodID, '')
+       AND (IFNULL(DepartID, '') IN ('', '...') OR r.DepartID = DepartID)
+       AND (IFNULL(EmpID, '') IN ('', '...') OR e.EmpID = EmpID);
+END //
+
+DELIMITER ;
+
+-- The score scale of an indicator for a class (HK_frmIndex4Scr): rows staged with IsTemp=1 under SessionID replace the scale when IsTemp=0.
+CREATE TABLE HK_tblIndex4Scr (
+    RowID     INT           NOT NULL AUTO_INCREMENT PRIMARY KEY,
+    SessionID VARCHAR(20)   NOT NULL DEFAULT '',
+    IsTemp    BOOLEAN       NOT NULL DEFAULT 0,
+    Index4ID  VARCHAR(20)   NOT NULL,
+    ClassID   VARCHAR(10)   NOT NULL DEFAULT '',
+    Value1    DECIMAL(18,4) NOT NULL DEFAULT 0,
+    Score     DECIMAL(18,4) NOT NULL DEFAULT 0,
+    Remark    VARCHAR(250)  NOT NULL DEFAULT '',
+    KEY (Index4ID, ClassID), KEY (SessionID)
+);
+
+DELIMITER //
+
+CREATE PROCEDURE HK_spIndex4Scr_Get(IN Index4ID VARCHAR(20), IN ClassID VARCHAR(10))
+BEGIN
+    SELECT s.RowID, s.Index4ID, s.ClassID, s.Value1, s.Score, s.Remark FROM HK_tblIndex4Scr s
+     WHERE s.IsTemp = 0 AND s.Index4ID = IFNULL(Index4ID, '') AND s.ClassID = IFNULL(ClassID, '') ORDER BY s.Value1;
+END //
+
+CREATE PROCEDURE HK_spIndex4Scr_Save(IN SessionID VARCHAR(20), IN Index4ID VARCHAR(20), IN ClassID VARCHAR(10), IN Value1 DECIMAL(18,4),
+    IN Score DECIMAL(18,4), IN Remark VARCHAR(250), IN IsTemp BOOLEAN)
+BEGIN
+    IF IsTemp THEN
+        INSERT INTO HK_tblIndex4Scr (SessionID, IsTemp, Index4ID, ClassID, Value1, Score, Remark)
+        VALUES (SessionID, 1, IFNULL(Index4ID, ''), IFNULL(ClassID, ''), IFNULL(Value1, 0), IFNULL(Score, 0), IFNULL(Remark, ''));
+    ELSE
+        DELETE s FROM HK_tblIndex4Scr s WHERE s.IsTemp = 0 AND s.Index4ID = IFNULL(Index4ID, '') AND s.ClassID = IFNULL(ClassID, '');
+        UPDATE HK_tblIndex4Scr s SET s.IsTemp = 0, s.SessionID = ''
+         WHERE s.IsTemp = 1 AND s.SessionID = SessionID AND s.Index4ID = IFNULL(Index4ID, '') AND s.ClassID = IFNULL(ClassID, '');
+    END IF;
+END //
+
+-- Stages the scale of the sheet that AP_ImportExcel saved as z<OutputName>_HK_tmpIndex4Scr (Index4ID, ClassID, Value1, Score, Remark) as saved rows.
+CREATE PROCEDURE HK_spIndex4Scr_Imp(IN OutputName VARCHAR(100))
+BEGIN
+    SET @HK_sql = CONCAT('INSERT INTO HK_tblIndex4Scr (Index4ID, ClassID, Value1, Score, Remark) SELECT s.Index4ID, IFNULL(s.ClassID, ''''), ',
+                         'IFNULL(s.Value1, 0), IFNULL(s.Score, 0), IFNULL(s.Remark, '''') FROM `z', REPLACE(OutputName, '`', ''), '_HK_tmpIndex4Scr` s');
+    PREPARE HK_stmt FROM @HK_sql;
+    EXECUTE HK_stmt;
+    DEALLOCATE PREPARE HK_stmt;
+END //
+
+DELIMITER ;
