@@ -1,0 +1,75 @@
+Imports DevExpress.XtraGrid.Views.Grid
+Imports Welvotro.AP
+
+' The general ledger's reports and its voucher print, on entries the tests write as GA_spEntry_Save leaves them.
+<Collection("Program")>
+Public Class GATests
+    Private Shared Sub Exec(sql As String)
+        With JS_SVR
+            .SqlCmdType = CommandType.Text
+            .SqlText = sql
+            .SqlParaClear()
+            .ExecNonTrans()
+        End With
+    End Sub
+
+    Private Shared Function Rows(sql As String) As String()
+        With JS_SVR
+            .SqlCmdType = CommandType.Text
+            .SqlText = sql
+            .SqlParaClear()
+            Return .ReturnDataTable.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray()
+        End With
+    End Function
+
+    ' An entry dated days from today: 1000 from the cost account TGA2 against the cash account TGA1.
+    Private Shared Sub Entry(mRowID As String, days As Integer)
+        Exec("DELETE FROM GA_tblEntryDetail WHERE MRowID = '" & mRowID & "'")
+        Exec("DELETE FROM GA_tblEntry WHERE MRowID = '" & mRowID & "'")
+        Exec("INSERT INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, Memo1, TransID) VALUES ('" & mRowID & "', '" & mRowID & "', DATE_ADD(CURDATE(), INTERVAL " & days & " DAY), 'Bút toán GA', 'GJ')")
+        Exec("INSERT INTO GA_tblEntryDetail (RowID, MRowID, AccountID, Debit, Credit, iRow, OffsetID) VALUES ('" & mRowID & "A', '" & mRowID & "', 'TGA2', 1000, 0, 1, '1'), " &
+             "('" & mRowID & "B', '" & mRowID & "', 'TGA1', 0, 1000, 2, '1'), ('" & mRowID & "C', '" & mRowID & "', 'TGA2', 50, 0, 3, 'GC'), ('" & mRowID & "D', '" & mRowID & "', 'TGA1', 0, 50, 4, 'GC')")
+    End Sub
+
+    <Fact>
+    Public Sub Trial_SplitsOpeningPeriodAndClosingBalancesOnTheBandedLayout()
+        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('TGA1', 'Tiền GA', 3), ('TGA2', 'Chi phí GA', 7)")
+        Entry("TGA-OLD", -40)
+        Entry("TGA-NEW", 0)
+        Dim screen = Session.Open("GA11")
+        Session.Find(Of AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date1 = Today.AddDays(-1)
+        Session.Find(Of AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date2 = Today
+        Session.Find(Of AP_PrintListed)(screen, "AP_AcctListed1").Text = "TGA1"
+        Session.Press(screen, "btnGrid")
+        Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
+        Assert.Equal(1, grid.RowCount)
+        Assert.Equal({1050D, 0D, 0D, 1050D, 2100D, 0D}, {"BaseCrdA", "BaseDebA", "BaseDebB", "BaseCrdB", "BaseCrdC", "BaseDebC"}.Select(Function(c) CDec(grid.GetRowCellValue(0, c))).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub VoucherPrint_WritesThePickedEntrysLinesAndOnlyTheOffsetsAsked()
+        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('TGA1', 'Tiền GA', 3), ('TGA2', 'Chi phí GA', 7)")
+        Entry("TGA-PRT", 0)
+        Exec("DELETE FROM CZ_tblSelectedList WHERE SessionID = 'TGA-PRT'")
+        Exec("INSERT INTO CZ_tblSelectedList (SessionID, MRowID) VALUES ('TGA-PRT', 'TGA-PRT')")
+        With JS_SVR
+            .SqlCmdType = CommandType.StoredProcedure
+            .SqlText = "GA_prtEntry1"
+            .SqlParaClear()
+            .SqlParaAdd("@OffsetID", "GC")
+            .SqlParaAdd("@SessionID", "TGA-PRT")
+            .SqlParaAdd("@OutputName", JS_OutputName)
+            Assert.True(.ExecNonQuery)
+        End With
+        Assert.Equal({"TGA2 50 Chi phí GA", "TGA1 0 Tiền GA"}, Rows("SELECT CONCAT(AccountID, ' ', CAST(Debit AS SIGNED), ' ', AccountName1) FROM `z" & JS_OutputName & "_GA_tmpEntry1` ORDER BY iRow"))
+        Dim print As New GA.GA_prtEntry1
+        print.ParaFR.SessionID = "TGA-PRT"
+        print.Show()
+        Session.Press(print, "btnPrint")
+        Assert.Equal({"1050 4"}, Rows("SELECT CONCAT(CAST(MAX(BaseAmt) AS SIGNED), ' ', COUNT(*)) FROM `z" & JS_OutputName & "_GA_tmpEntry2`"))
+        For Each f In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Name = "FR_frmMaster").ToArray()
+            f.Close()
+        Next
+        print.Close()
+    End Sub
+End Class
