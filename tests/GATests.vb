@@ -31,9 +31,16 @@ Public Class GATests
              "('" & mRowID & "B', '" & mRowID & "', 'TGA1', 0, 1000, 2, '1'), ('" & mRowID & "C', '" & mRowID & "', 'TGA2', 50, 0, 3, 'GC'), ('" & mRowID & "D', '" & mRowID & "', 'TGA1', 0, 50, 4, 'GC')")
     End Sub
 
+    ' Other tests' entries of yesterday and today leave the reports' window.
+    Private Shared Sub ClearRecent()
+        Exec("DELETE d FROM GA_tblEntryDetail d JOIN GA_tblEntry e ON e.MRowID = d.MRowID WHERE e.DocumentDate >= DATE_ADD(CURDATE(), INTERVAL -1 DAY)")
+        Exec("DELETE FROM GA_tblEntry WHERE DocumentDate >= DATE_ADD(CURDATE(), INTERVAL -1 DAY)")
+    End Sub
+
     <Fact>
     Public Sub Trial_SplitsOpeningPeriodAndClosingBalancesOnTheBandedLayout()
         Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('TGA1', 'Tiền GA', 3), ('TGA2', 'Chi phí GA', 7)")
+        ClearRecent()
         Entry("TGA-OLD", -40)
         Entry("TGA-NEW", 0)
         Dim screen = Session.Open("GA11")
@@ -71,5 +78,24 @@ Public Class GATests
             f.Close()
         Next
         print.Close()
+    End Sub
+    <Fact>
+    Public Sub Journal_ListsTheLinesAndPairsDebitsWithTheCreditsOfTheirOffset()
+        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('TGA1', 'Tiền GA', 3), ('TGA2', 'Chi phí GA', 7)")
+        ClearRecent()
+        Entry("TGA-JNL", 0)
+        Exec("INSERT INTO GA_tblEntryDetail (RowID, MRowID, AccountID, Debit, Credit, iRow, OffsetID) VALUES ('TGA-JNLE', 'TGA-JNL', 'TGA3', 0, 0, 5, '1')")
+        Exec("UPDATE GA_tblEntryDetail SET Credit = 600 WHERE RowID = 'TGA-JNLB'")
+        Exec("UPDATE GA_tblEntryDetail SET Credit = 400 WHERE RowID = 'TGA-JNLE'")
+        Dim screen = Session.Open("GA15")
+        Session.Find(Of AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date1 = Today.AddDays(-1)
+        Session.Find(Of AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date2 = Today
+        Session.Press(screen, "btnGrid")
+        Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
+        Assert.Equal(5, grid.RowCount)
+        Assert.Equal(1050D, CDec(grid.Columns("BaseDeb").SummaryItem.SummaryValue))
+        Session.Find(Of AP_Option2)(screen, "AP_Option21").Value = 2
+        Session.Press(screen, "btnGrid")
+        Assert.Equal({"TGA2 TGA1 600", "TGA2 TGA3 400", "TGA2 TGA1 50"}, Enumerable.Range(0, grid.RowCount).Select(Function(i) grid.GetRowCellValue(i, "DebAcctID") & " " & grid.GetRowCellValue(i, "CrdAcctID") & " " & CDec(grid.GetRowCellValue(i, "BaseAmt")).ToString("0")).ToArray())
     End Sub
 End Class

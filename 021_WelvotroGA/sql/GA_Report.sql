@@ -40,4 +40,39 @@ BEGIN
     CALL GA_spReport_Output(OutputName, 'Trial', IsReturn);
 END //
 
+-- General journal: iReport 2 pairs each debit line with the credit lines of its entry and offset (the debit shared out over them
+-- by their credits); else one row a line with its amounts in base and original currency.
+CREATE PROCEDURE GA_rptJournal(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN,
+    IN iData TINYINT, IN iReport TINYINT, IN OutputName VARCHAR(100))
+BEGIN
+    DROP TEMPORARY TABLE IF EXISTS GA_tmpOut;
+    IF iReport = 2 THEN
+        CREATE TEMPORARY TABLE GA_tmpOut AS
+        SELECT e.MRowID, e.TransID, e.DocumentID, e.DocumentDate, e.Memo1, e.BranchID,
+               b.AccountID AS DebAcctID, c.AccountID AS CrdAcctID, b.ProjID AS DebProjID, c.ProjID AS CrdProjID, b.JobID AS DebJobID,
+               c.JobID AS CrdJobID, b.CostID AS DebCostID, c.CostID AS CrdCostID, b.DebtObjID AS DebObjID, c.DebtObjID AS CrdObjID,
+               ROUND(b.Debit * c.Credit / t.Credit, 0) AS BaseAmt, e.CreatorID, e.CreatedDate
+          FROM GA_tblEntry e
+          JOIN GA_tblEntryDetail b ON b.MRowID = e.MRowID AND b.SessionID = '' AND b.Debit <> 0
+          JOIN GA_tblEntryDetail c ON c.MRowID = e.MRowID AND c.SessionID = '' AND c.Credit <> 0 AND c.OffsetID = b.OffsetID
+          JOIN (SELECT d.MRowID, d.OffsetID, SUM(d.Credit) AS Credit FROM GA_tblEntryDetail d WHERE d.SessionID = '' GROUP BY d.MRowID, d.OffsetID) t
+            ON t.MRowID = e.MRowID AND t.OffsetID = b.OffsetID
+         WHERE e.DocumentDate BETWEEN Date1 AND Date2 AND (IFNULL(iData, 0) = 0 OR e.iData = iData)
+         ORDER BY e.DocumentDate, e.DocumentID, b.iRow, c.iRow;
+    ELSE
+        CREATE TEMPORARY TABLE GA_tmpOut AS
+        SELECT e.MRowID, e.TransID, e.DocumentID, e.DocumentDate, e.Memo1, e.BranchID, d.AccountID, IFNULL(a.AccountName1, '') AS AccountName1,
+               d.Debit AS BaseDeb, d.Credit AS BaseCrd, d.OrglID, d.OrglRate, IF(d.Debit <> 0, d.OrglAmt, 0) AS OrglDeb,
+               IF(d.Debit = 0, d.OrglAmt, 0) AS OrglCrd, d.ProjID, d.JobID, d.CostID, d.DebtObjID, IFNULL(o.ObjectName1, '') AS ObjectName1,
+               d.Remark1, e.CreatorID, e.CreatedDate
+          FROM GA_tblEntry e
+          JOIN GA_tblEntryDetail d ON d.MRowID = e.MRowID AND d.SessionID = ''
+          LEFT JOIN CL_tblAccountList a ON a.AccountID = d.AccountID
+          LEFT JOIN CL_tblObjectList o ON o.ObjectID = d.DebtObjID
+         WHERE e.DocumentDate BETWEEN Date1 AND Date2 AND (IFNULL(iData, 0) = 0 OR e.iData = iData)
+         ORDER BY e.DocumentDate, e.DocumentID, d.iRow;
+    END IF;
+    CALL GA_spReport_Output(OutputName, 'Journal', IsReturn);
+END //
+
 DELIMITER ;
