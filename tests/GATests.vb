@@ -98,4 +98,20 @@ Public Class GATests
         Session.Press(screen, "btnGrid")
         Assert.Equal({"TGA2 TGA1 600", "TGA2 TGA3 400", "TGA2 TGA1 50"}, Enumerable.Range(0, grid.RowCount).Select(Function(i) grid.GetRowCellValue(i, "DebAcctID") & " " & grid.GetRowCellValue(i, "CrdAcctID") & " " & CDec(grid.GetRowCellValue(i, "BaseAmt")).ToString("0")).ToArray())
     End Sub
+    <Fact>
+    Public Sub Closing_OpensAndClosesThePeriodsExpensesInto911()
+        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('TGA1', 'Tiền GA', 3), ('6TGA', 'Chi phí 6 GA', 7), ('911', 'Kết quả', 9), ('421', 'Lợi nhuận', 9)")
+        ClearRecent()
+        Exec("INSERT INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, TransID, BranchID) VALUES ('TGA-CLS', 'TGA-CLS', CURDATE(), 'GJ', '" & JS_BranchID & "')")
+        Exec("INSERT INTO GA_tblEntryDetail (RowID, MRowID, AccountID, Debit, Credit, iRow) VALUES ('TGA-CLSA', 'TGA-CLS', '6TGA', 300, 0, 1), ('TGA-CLSB', 'TGA-CLS', 'TGA1', 0, 300, 2)")
+        JS_dtAcct = Nothing
+        Dim screen = Session.Open("GCE")
+        Session.Find(Of JS_Combo)(screen, "cmbBranchID").Text = JS_BranchID
+        Session.Find(Of JS_Combo)(screen, "cmbPeriodID").Text = Today.ToString("yyyy/MM")
+        Session.Find(Of JS_Combo)(screen, "cmb911").Text = "911"
+        Session.Find(Of JS_Combo)(screen, "cmb421").Text = "421"
+        Session.Press(screen, "btnAdd")
+        Dim lines = Session.Find(Of GridView)(screen, "dgvDetail")
+        Assert.Equal({"6TGA 0 300", "911 300 0", "911 0 300", "421 300 0"}, Enumerable.Range(0, lines.RowCount).Select(Function(i) lines.GetRowCellValue(i, "AccountID") & " " & CDec(lines.GetRowCellValue(i, "Debit")).ToString("0") & " " & CDec(lines.GetRowCellValue(i, "Credit")).ToString("0")).ToArray())
+    End Sub
 End Class

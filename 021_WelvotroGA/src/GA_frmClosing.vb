@@ -48,10 +48,12 @@ Public Class GA_frmClosing
     End Sub
     ''' <summary>The accounts under _Parent; one is preselected only when it stands alone.</summary>
     Private Sub AcctLoad(ByVal cmb As JS_Combo, ByVal _Parent As String)
+        ' Its New fills JS_dtAcct, which the query below reads.
+        Dim list As New CL_cmbAccountList
         Dim rows As EnumerableRowCollection(Of DataRow) = From row In JS_dtAcct
                 Where row.Field(Of String)("AccountID").StartsWith(_Parent)
                 Select row
-        With New CL_cmbAccountList
+        With list
             .Combo = cmb
             .DataSet(JS_Data.JS_Linq2Table(rows, JS_dtAcct))
         End With
