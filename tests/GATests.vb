@@ -114,4 +114,18 @@ Public Class GATests
         Dim lines = Session.Find(Of GridView)(screen, "dgvDetail")
         Assert.Equal({"6TGA 0 300", "911 300 0", "911 0 300", "421 300 0"}, Enumerable.Range(0, lines.RowCount).Select(Function(i) lines.GetRowCellValue(i, "AccountID") & " " & CDec(lines.GetRowCellValue(i, "Debit")).ToString("0") & " " & CDec(lines.GetRowCellValue(i, "Credit")).ToString("0")).ToArray())
     End Sub
+    <Fact>
+    Public Sub Costing2_SumsTheAccountsLinesByCostCentreAndItem()
+        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('TGA1', 'Tiền GA', 3), ('TGA2', 'Chi phí GA', 7)")
+        ClearRecent()
+        Entry("TGA-CST", 0)
+        Exec("UPDATE GA_tblEntryDetail SET JobID = 'TGAJ', CostID = 'TGAC' WHERE RowID = 'TGA-CSTA'")
+        Dim screen = Session.Open("GA22")
+        Session.Find(Of AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date1 = Today.AddDays(-1)
+        Session.Find(Of AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date2 = Today
+        Session.Find(Of AP_PrintListed)(screen, "AP_AcctListed").Text = "TGA2"
+        Session.Press(screen, "btnGrid")
+        Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
+        Assert.Equal({"  50", "TGAJ TGAC 1000"}, Enumerable.Range(0, grid.RowCount).Select(Function(i) grid.GetRowCellValue(i, "JobID") & " " & grid.GetRowCellValue(i, "CostID") & " " & CDec(grid.GetRowCellValue(i, "Amount")).ToString("0")).ToArray())
+    End Sub
 End Class

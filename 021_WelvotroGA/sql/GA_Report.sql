@@ -75,4 +75,27 @@ BEGIN
     CALL GA_spReport_Output(OutputName, 'Journal', IsReturn);
 END //
 
+-- Cost summary: the lines between the dates on the account (ProjID, JobID, CostID: '', '%' or '<Listed>' all, else those under it),
+-- by account, project, cost centre and cost item; Amount is debit less credit.
+CREATE PROCEDURE GA_rptCosting2(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN AccountID VARCHAR(50), IN ProjID VARCHAR(50),
+    IN JobID VARCHAR(50), IN CostID VARCHAR(50), IN iData TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
+BEGIN
+    DROP TEMPORARY TABLE IF EXISTS GA_tmpOut;
+    CREATE TEMPORARY TABLE GA_tmpOut AS
+    SELECT d.AccountID, d.ProjID, d.JobID, IFNULL(j.JobName1, '') AS JobName1, d.CostID, IFNULL(c.CostName1, '') AS CostName1,
+           SUM(d.Debit) AS BaseDeb, SUM(d.Credit) AS BaseCrd, SUM(d.Debit - d.Credit) AS Amount
+      FROM GA_tblEntry e
+      JOIN GA_tblEntryDetail d ON d.MRowID = e.MRowID AND d.SessionID = ''
+      LEFT JOIN CL_tblJobList j ON j.JobID = d.JobID
+      LEFT JOIN CL_tblCostList c ON c.CostID = d.CostID
+     WHERE e.DocumentDate BETWEEN Date1 AND Date2 AND (IFNULL(iData, 0) = 0 OR e.iData = iData)
+       AND d.AccountID LIKE IF(IFNULL(AccountID, '') IN ('', '%', '<Listed>'), '%', CONCAT(AccountID, '%'))
+       AND d.ProjID LIKE IF(IFNULL(ProjID, '') IN ('', '%', '<Listed>'), '%', CONCAT(ProjID, '%'))
+       AND d.JobID LIKE IF(IFNULL(JobID, '') IN ('', '%', '<Listed>'), '%', CONCAT(JobID, '%'))
+       AND d.CostID LIKE IF(IFNULL(CostID, '') IN ('', '%', '<Listed>'), '%', CONCAT(CostID, '%'))
+     GROUP BY d.AccountID, d.ProjID, d.JobID, j.JobName1, d.CostID, c.CostName1
+     ORDER BY d.AccountID, d.ProjID, d.JobID, d.CostID;
+    CALL GA_spReport_Output(OutputName, 'Costing', IsReturn);
+END //
+
 DELIMITER ;

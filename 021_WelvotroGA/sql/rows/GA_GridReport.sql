@@ -48,3 +48,15 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('GA152', 'CrdObjID', 'CrdObjID', N'Có', 80, 4, 0, '', 13, 0, 0, 1),
 ('GA152', 'CreatorID', 'CreatorID', N'Người tạo', 80, 4, 0, '', 14, 0, 0, 1),
 ('GA152', 'CreatedDate', 'CreatedDate', N'Ngày tạo', 120, 3, 0, '', 15, 0, 0, 1);
+INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly, IsCount, IsFilterRow, IsGroupPanel, IsShowFooter) VALUES
+('GA22', N'Bảng kê chi phí tổng hợp', 1, 0, 1, 0, 1);
+INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex, IsSum, IsFixed, IsVisible) VALUES
+('GA22', 'AccountID', 'AccountID', N'Tài khoản', 80, 4, 0, '', 0, 0, 1, 1),
+('GA22', 'ProjID', 'ProjID', N'Dự án', 80, 4, 0, '', 1, 0, 0, 1),
+('GA22', 'JobID', 'JobID', N'Mã', 80, 4, 0, '', 2, 0, 0, 1),
+('GA22', 'JobName1', 'JobName1', N'Tên', 180, 4, 0, '', 3, 0, 0, 1),
+('GA22', 'CostID', 'CostID', N'Mã', 80, 4, 0, '', 4, 0, 0, 1),
+('GA22', 'CostName1', 'CostName1', N'Tên', 180, 4, 0, '', 5, 0, 0, 1),
+('GA22', 'BaseDeb', 'BaseDeb', N'Nợ', 110, 2, 0, 'B', 6, 1, 0, 1),
+('GA22', 'BaseCrd', 'BaseCrd', N'Có', 110, 2, 0, 'B', 7, 1, 0, 1),
+('GA22', 'Amount', 'Amount', N'Chi phí', 110, 2, 0, 'B', 8, 1, 0, 1);
