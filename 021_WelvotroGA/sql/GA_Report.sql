@@ -40,4 +40,62 @@ BEGIN
     CALL GA_spReport_Output(OutputName, 'Trial', IsReturn);
 END //
 
+-- General journal: iReport 2 pairs each debit line with the credit lines of its entry and offset (the debit shared out over them
+-- by their credits); else one row a line with its amounts in base and original currency.
+CREATE PROCEDURE GA_rptJournal(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN,
+    IN iData TINYINT, IN iReport TINYINT, IN OutputName VARCHAR(100))
+BEGIN
+    DROP TEMPORARY TABLE IF EXISTS GA_tmpOut;
+    IF iReport = 2 THEN
+        CREATE TEMPORARY TABLE GA_tmpOut AS
+        SELECT e.MRowID, e.TransID, e.DocumentID, e.DocumentDate, e.Memo1, e.BranchID,
+               b.AccountID AS DebAcctID, c.AccountID AS CrdAcctID, b.ProjID AS DebProjID, c.ProjID AS CrdProjID, b.JobID AS DebJobID,
+               c.JobID AS CrdJobID, b.CostID AS DebCostID, c.CostID AS CrdCostID, b.DebtObjID AS DebObjID, c.DebtObjID AS CrdObjID,
+               ROUND(b.Debit * c.Credit / t.Credit, 0) AS BaseAmt, e.CreatorID, e.CreatedDate
+          FROM GA_tblEntry e
+          JOIN GA_tblEntryDetail b ON b.MRowID = e.MRowID AND b.SessionID = '' AND b.Debit <> 0
+          JOIN GA_tblEntryDetail c ON c.MRowID = e.MRowID AND c.SessionID = '' AND c.Credit <> 0 AND c.OffsetID = b.OffsetID
+          JOIN (SELECT d.MRowID, d.OffsetID, SUM(d.Credit) AS Credit FROM GA_tblEntryDetail d WHERE d.SessionID = '' GROUP BY d.MRowID, d.OffsetID) t
+            ON t.MRowID = e.MRowID AND t.OffsetID = b.OffsetID
+         WHERE e.DocumentDate BETWEEN Date1 AND Date2 AND (IFNULL(iData, 0) = 0 OR e.iData = iData)
+         ORDER BY e.DocumentDate, e.DocumentID, b.iRow, c.iRow;
+    ELSE
+        CREATE TEMPORARY TABLE GA_tmpOut AS
+        SELECT e.MRowID, e.TransID, e.DocumentID, e.DocumentDate, e.Memo1, e.BranchID, d.AccountID, IFNULL(a.AccountName1, '') AS AccountName1,
+               d.Debit AS BaseDeb, d.Credit AS BaseCrd, d.OrglID, d.OrglRate, IF(d.Debit <> 0, d.OrglAmt, 0) AS OrglDeb,
+               IF(d.Debit = 0, d.OrglAmt, 0) AS OrglCrd, d.ProjID, d.JobID, d.CostID, d.DebtObjID, IFNULL(o.ObjectName1, '') AS ObjectName1,
+               d.Remark1, e.CreatorID, e.CreatedDate
+          FROM GA_tblEntry e
+          JOIN GA_tblEntryDetail d ON d.MRowID = e.MRowID AND d.SessionID = ''
+          LEFT JOIN CL_tblAccountList a ON a.AccountID = d.AccountID
+          LEFT JOIN CL_tblObjectList o ON o.ObjectID = d.DebtObjID
+         WHERE e.DocumentDate BETWEEN Date1 AND Date2 AND (IFNULL(iData, 0) = 0 OR e.iData = iData)
+         ORDER BY e.DocumentDate, e.DocumentID, d.iRow;
+    END IF;
+    CALL GA_spReport_Output(OutputName, 'Journal', IsReturn);
+END //
+
+-- Cost summary: the lines between the dates on the account (ProjID, JobID, CostID: '', '%' or '<Listed>' all, else those under it),
+-- by account, project, cost centre and cost item; Amount is debit less credit.
+CREATE PROCEDURE GA_rptCosting2(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN AccountID VARCHAR(50), IN ProjID VARCHAR(50),
+    IN JobID VARCHAR(50), IN CostID VARCHAR(50), IN iData TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
+BEGIN
+    DROP TEMPORARY TABLE IF EXISTS GA_tmpOut;
+    CREATE TEMPORARY TABLE GA_tmpOut AS
+    SELECT d.AccountID, d.ProjID, d.JobID, IFNULL(j.JobName1, '') AS JobName1, d.CostID, IFNULL(c.CostName1, '') AS CostName1,
+           SUM(d.Debit) AS BaseDeb, SUM(d.Credit) AS BaseCrd, SUM(d.Debit - d.Credit) AS Amount
+      FROM GA_tblEntry e
+      JOIN GA_tblEntryDetail d ON d.MRowID = e.MRowID AND d.SessionID = ''
+      LEFT JOIN CL_tblJobList j ON j.JobID = d.JobID
+      LEFT JOIN CL_tblCostList c ON c.CostID = d.CostID
+     WHERE e.DocumentDate BETWEEN Date1 AND Date2 AND (IFNULL(iData, 0) = 0 OR e.iData = iData)
+       AND d.AccountID LIKE IF(IFNULL(AccountID, '') IN ('', '%', '<Listed>'), '%', CONCAT(AccountID, '%'))
+       AND d.ProjID LIKE IF(IFNULL(ProjID, '') IN ('', '%', '<Listed>'), '%', CONCAT(ProjID, '%'))
+       AND d.JobID LIKE IF(IFNULL(JobID, '') IN ('', '%', '<Listed>'), '%', CONCAT(JobID, '%'))
+       AND d.CostID LIKE IF(IFNULL(CostID, '') IN ('', '%', '<Listed>'), '%', CONCAT(CostID, '%'))
+     GROUP BY d.AccountID, d.ProjID, d.JobID, j.JobName1, d.CostID, c.CostName1
+     ORDER BY d.AccountID, d.ProjID, d.JobID, d.CostID;
+    CALL GA_spReport_Output(OutputName, 'Costing', IsReturn);
+END //
+
 DELIMITER ;

@@ -1,0 +1,131 @@
+Imports DevExpress.XtraGrid.Views.Grid
+Imports Welvotro.AP
+
+' The general ledger's reports and its voucher print, on entries the tests write as GA_spEntry_Save leaves them.
+<Collection("Program")>
+Public Class GATests
+    Private Shared Sub Exec(sql As String)
+        With JS_SVR
+            .SqlCmdType = CommandType.Text
+            .SqlText = sql
+            .SqlParaClear()
+            .ExecNonTrans()
+        End With
+    End Sub
+
+    Private Shared Function Rows(sql As String) As String()
+        With JS_SVR
+            .SqlCmdType = CommandType.Text
+            .SqlText = sql
+            .SqlParaClear()
+            Return .ReturnDataTable.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray()
+        End With
+    End Function
+
+    ' An entry dated days from today: 1000 from the cost account TGA2 against the cash account TGA1.
+    Private Shared Sub Entry(mRowID As String, days As Integer)
+        Exec("DELETE FROM GA_tblEntryDetail WHERE MRowID = '" & mRowID & "'")
+        Exec("DELETE FROM GA_tblEntry WHERE MRowID = '" & mRowID & "'")
+        Exec("INSERT INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, Memo1, TransID) VALUES ('" & mRowID & "', '" & mRowID & "', DATE_ADD(CURDATE(), INTERVAL " & days & " DAY), 'Bút toán GA', 'GJ')")
+        Exec("INSERT INTO GA_tblEntryDetail (RowID, MRowID, AccountID, Debit, Credit, iRow, OffsetID) VALUES ('" & mRowID & "A', '" & mRowID & "', 'TGA2', 1000, 0, 1, '1'), " &
+             "('" & mRowID & "B', '" & mRowID & "', 'TGA1', 0, 1000, 2, '1'), ('" & mRowID & "C', '" & mRowID & "', 'TGA2', 50, 0, 3, 'GC'), ('" & mRowID & "D', '" & mRowID & "', 'TGA1', 0, 50, 4, 'GC')")
+    End Sub
+
+    ' Other tests' entries of yesterday and today leave the reports' window.
+    Private Shared Sub ClearRecent()
+        Exec("DELETE d FROM GA_tblEntryDetail d JOIN GA_tblEntry e ON e.MRowID = d.MRowID WHERE e.DocumentDate >= DATE_ADD(CURDATE(), INTERVAL -1 DAY)")
+        Exec("DELETE FROM GA_tblEntry WHERE DocumentDate >= DATE_ADD(CURDATE(), INTERVAL -1 DAY)")
+    End Sub
+
+    <Fact>
+    Public Sub Trial_SplitsOpeningPeriodAndClosingBalancesOnTheBandedLayout()
+        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('TGA1', 'Tiền GA', 3), ('TGA2', 'Chi phí GA', 7)")
+        ClearRecent()
+        Entry("TGA-OLD", -40)
+        Entry("TGA-NEW", 0)
+        Dim screen = Session.Open("GA11")
+        Session.Find(Of AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date1 = Today.AddDays(-1)
+        Session.Find(Of AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date2 = Today
+        Session.Find(Of AP_PrintListed)(screen, "AP_AcctListed1").Text = "TGA1"
+        Session.Press(screen, "btnGrid")
+        Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
+        Assert.Equal(1, grid.RowCount)
+        Assert.Equal({1050D, 0D, 0D, 1050D, 2100D, 0D}, {"BaseCrdA", "BaseDebA", "BaseDebB", "BaseCrdB", "BaseCrdC", "BaseDebC"}.Select(Function(c) CDec(grid.GetRowCellValue(0, c))).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub VoucherPrint_WritesThePickedEntrysLinesAndOnlyTheOffsetsAsked()
+        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('TGA1', 'Tiền GA', 3), ('TGA2', 'Chi phí GA', 7)")
+        Entry("TGA-PRT", 0)
+        Exec("DELETE FROM CZ_tblSelectedList WHERE SessionID = 'TGA-PRT'")
+        Exec("INSERT INTO CZ_tblSelectedList (SessionID, MRowID) VALUES ('TGA-PRT', 'TGA-PRT')")
+        With JS_SVR
+            .SqlCmdType = CommandType.StoredProcedure
+            .SqlText = "GA_prtEntry1"
+            .SqlParaClear()
+            .SqlParaAdd("@OffsetID", "GC")
+            .SqlParaAdd("@SessionID", "TGA-PRT")
+            .SqlParaAdd("@OutputName", JS_OutputName)
+            Assert.True(.ExecNonQuery)
+        End With
+        Assert.Equal({"TGA2 50 Chi phí GA", "TGA1 0 Tiền GA"}, Rows("SELECT CONCAT(AccountID, ' ', CAST(Debit AS SIGNED), ' ', AccountName1) FROM `z" & JS_OutputName & "_GA_tmpEntry1` ORDER BY iRow"))
+        Dim print As New GA.GA_prtEntry1
+        print.ParaFR.SessionID = "TGA-PRT"
+        print.Show()
+        Session.Press(print, "btnPrint")
+        Assert.Equal({"1050 4"}, Rows("SELECT CONCAT(CAST(MAX(BaseAmt) AS SIGNED), ' ', COUNT(*)) FROM `z" & JS_OutputName & "_GA_tmpEntry2`"))
+        For Each f In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Name = "FR_frmMaster").ToArray()
+            f.Close()
+        Next
+        print.Close()
+    End Sub
+    <Fact>
+    Public Sub Journal_ListsTheLinesAndPairsDebitsWithTheCreditsOfTheirOffset()
+        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('TGA1', 'Tiền GA', 3), ('TGA2', 'Chi phí GA', 7)")
+        ClearRecent()
+        Entry("TGA-JNL", 0)
+        Exec("INSERT INTO GA_tblEntryDetail (RowID, MRowID, AccountID, Debit, Credit, iRow, OffsetID) VALUES ('TGA-JNLE', 'TGA-JNL', 'TGA3', 0, 0, 5, '1')")
+        Exec("UPDATE GA_tblEntryDetail SET Credit = 600 WHERE RowID = 'TGA-JNLB'")
+        Exec("UPDATE GA_tblEntryDetail SET Credit = 400 WHERE RowID = 'TGA-JNLE'")
+        Dim screen = Session.Open("GA15")
+        Session.Find(Of AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date1 = Today.AddDays(-1)
+        Session.Find(Of AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date2 = Today
+        Session.Press(screen, "btnGrid")
+        Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
+        Assert.Equal(5, grid.RowCount)
+        Assert.Equal(1050D, CDec(grid.Columns("BaseDeb").SummaryItem.SummaryValue))
+        Session.Find(Of AP_Option2)(screen, "AP_Option21").Value = 2
+        Session.Press(screen, "btnGrid")
+        Assert.Equal({"TGA2 TGA1 600", "TGA2 TGA3 400", "TGA2 TGA1 50"}, Enumerable.Range(0, grid.RowCount).Select(Function(i) grid.GetRowCellValue(i, "DebAcctID") & " " & grid.GetRowCellValue(i, "CrdAcctID") & " " & CDec(grid.GetRowCellValue(i, "BaseAmt")).ToString("0")).ToArray())
+    End Sub
+    <Fact>
+    Public Sub Closing_OpensAndClosesThePeriodsExpensesInto911()
+        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('TGA1', 'Tiền GA', 3), ('6TGA', 'Chi phí 6 GA', 7), ('911', 'Kết quả', 9), ('421', 'Lợi nhuận', 9)")
+        ClearRecent()
+        Exec("INSERT INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, TransID, BranchID) VALUES ('TGA-CLS', 'TGA-CLS', CURDATE(), 'GJ', '" & JS_BranchID & "')")
+        Exec("INSERT INTO GA_tblEntryDetail (RowID, MRowID, AccountID, Debit, Credit, iRow) VALUES ('TGA-CLSA', 'TGA-CLS', '6TGA', 300, 0, 1), ('TGA-CLSB', 'TGA-CLS', 'TGA1', 0, 300, 2)")
+        JS_dtAcct = Nothing
+        Dim screen = Session.Open("GCE")
+        Session.Find(Of JS_Combo)(screen, "cmbBranchID").Text = JS_BranchID
+        Session.Find(Of JS_Combo)(screen, "cmbPeriodID").Text = Today.ToString("yyyy/MM")
+        Session.Find(Of JS_Combo)(screen, "cmb911").Text = "911"
+        Session.Find(Of JS_Combo)(screen, "cmb421").Text = "421"
+        Session.Press(screen, "btnAdd")
+        Dim lines = Session.Find(Of GridView)(screen, "dgvDetail")
+        Assert.Equal({"6TGA 0 300", "911 300 0", "911 0 300", "421 300 0"}, Enumerable.Range(0, lines.RowCount).Select(Function(i) lines.GetRowCellValue(i, "AccountID") & " " & CDec(lines.GetRowCellValue(i, "Debit")).ToString("0") & " " & CDec(lines.GetRowCellValue(i, "Credit")).ToString("0")).ToArray())
+    End Sub
+    <Fact>
+    Public Sub Costing2_SumsTheAccountsLinesByCostCentreAndItem()
+        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('TGA1', 'Tiền GA', 3), ('TGA2', 'Chi phí GA', 7)")
+        ClearRecent()
+        Entry("TGA-CST", 0)
+        Exec("UPDATE GA_tblEntryDetail SET JobID = 'TGAJ', CostID = 'TGAC' WHERE RowID = 'TGA-CSTA'")
+        Dim screen = Session.Open("GA22")
+        Session.Find(Of AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date1 = Today.AddDays(-1)
+        Session.Find(Of AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date2 = Today
+        Session.Find(Of AP_PrintListed)(screen, "AP_AcctListed").Text = "TGA2"
+        Session.Press(screen, "btnGrid")
+        Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
+        Assert.Equal({"  50", "TGAJ TGAC 1000"}, Enumerable.Range(0, grid.RowCount).Select(Function(i) grid.GetRowCellValue(i, "JobID") & " " & grid.GetRowCellValue(i, "CostID") & " " & CDec(grid.GetRowCellValue(i, "Amount")).ToString("0")).ToArray())
+    End Sub
+End Class
