@@ -562,7 +562,7 @@ END //
 
 CREATE PROCEDURE CL_spItemList_Find(IN `Where` TEXT, IN IsCombo BOOLEAN, IN IsAdmin BOOLEAN, IN LoginID VARCHAR(20))
 BEGIN
-    SET @CL_sql = CONCAT('SELECT I.*, (SELECT g.ItemGrpName1 FROM CL_tblItemGrp g WHERE g.ItemGrpID = I.ItemGrpID) AS ItemGrpName, ',
+    SET @CL_sql = CONCAT('SELECT I.*, I.Factor1 AS Factor2, (SELECT g.ItemGrpName1 FROM CL_tblItemGrp g WHERE g.ItemGrpID = I.ItemGrpID) AS ItemGrpName, ',
                          '(SELECT u.UMName1 FROM CL_tblItemUM u WHERE u.UMID = I.UMID1) AS UMName, I.ItemName1 AS CellHint FROM CL_tblItemList I ',
                          CL_fnWhere(`Where`), ' ORDER BY I.ItemID');
     PREPARE CL_stmt FROM @CL_sql;

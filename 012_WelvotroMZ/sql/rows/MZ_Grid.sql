@@ -23,7 +23,7 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('MZ11', 'CreatorID', 'CreatorID', N'Người tạo', 80, 4, 0, '', 6, 1, 0, 1, 0),
 ('MZ11', 'MRowID', 'MRowID', N'Mã', 80, 4, 0, '', 7, 1, 0, 1, 0),
 ('MZ11F', 'FItemID', 'FItemID', N'Sản phẩm', 80, 4, 10, '', 1, 0, 0, 1, 1),
-('MZ11F', 'FItemName1', 'FItemName1', N'Tên sản phẩm', 200, 4, 0, '', 2, 0, 0, 1, 0),
+('MZ11F', 'ItemName1', 'ItemName1', N'Tên sản phẩm', 200, 4, 0, '', 2, 0, 0, 1, 0),
 ('MZ11F', 'FColorID', 'FColorID', N'Màu', 80, 4, 10, '', 3, 1, 0, 1, 1),
 ('MZ11F', 'FSizeID', 'FSizeID', N'Size', 80, 4, 10, '', 4, 1, 0, 1, 1),
 ('MZ11F', 'JobID', 'JobID', N'Công việc', 80, 4, 10, '', 5, 1, 0, 1, 1),
