@@ -3,7 +3,7 @@
 -- find bars of the entry screens.
 INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly, IsCount, IsFilterRow, IsGroupPanel, IsShowFooter) VALUES
 ('DM', N'Chứng từ công nợ', 1, 1, 1, 0, 1), ('DMC', N'Hợp đồng tín dụng', 1, 1, 1, 0, 1), ('LK.DMC', N'Hợp đồng tín dụng', 1, 0, 1, 0, 0),
-('DML', N'Hạn mức công nợ', 0, 1, 1, 0, 1),
+('DML', N'Hạn mức công nợ', 0, 1, 1, 0, 1), ('DMI', N'Tính lãi vay', 1, 1, 1, 0, 1), ('DMID', N'Lãi từng chứng từ', 0, 0, 0, 0, 1),
 ('DM11', N'Tuổi nợ phải thu', 1, 0, 1, 1, 1), ('DM31', N'Tuổi nợ phải trả', 1, 0, 1, 1, 1),
 ('DM121', N'Tình trạng chứng từ (phải thu)', 1, 0, 1, 1, 1), ('DM122', N'Tình trạng chứng từ (phải thu)', 1, 0, 1, 1, 1),
 ('DM321', N'Tình trạng chứng từ (phải trả)', 1, 0, 1, 1, 1), ('DM322', N'Tình trạng chứng từ (phải trả)', 1, 0, 1, 1, 1),
@@ -286,7 +286,28 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('DM77', 'AccountID', 'AccountID', N'Tài khoản', 90, 4, 0, '', 9, 1, 0, 1, 0),
 ('DM77', 'BaseBal', 'BaseBal', N'Số dư', 110, 2, 0, 'B', 10, 1, 1, 1, 0),
 ('DM77', 'OrglID', 'OrglID', N'Loại tiền', 90, 4, 0, '', 11, 1, 0, 1, 0),
-('DM77', 'OrglBal', 'OrglBal', N'Số dư nguyên tệ', 110, 2, 0, 'O', 12, 1, 1, 1, 0);
+('DM77', 'OrglBal', 'OrglBal', N'Số dư nguyên tệ', 110, 2, 0, 'O', 12, 1, 1, 1, 0),
+('DMI', 'MRowID', 'MRowID', N'MRowID', 90, 4, 0, '', 0, 0, 0, 0, 1),
+('DMI', 'Date1', 'Date1', N'Từ ngày', 80, 3, 0, '', 1, 0, 0, 1, 1),
+('DMI', 'Date2', 'Date2', N'Đến ngày', 80, 3, 0, '', 2, 1, 0, 1, 0),
+('DMI', 'BranchID', 'BranchID', N'Chi nhánh', 90, 4, 0, '', 3, 1, 0, 1, 0),
+('DMI', 'DebtAcctID', 'DebtAcctID', N'Tài khoản', 90, 4, 0, '', 4, 1, 0, 1, 0),
+('DMI', 'EarlyRate', 'EarlyRate', N'Lãi suất', 110, 2, 0, 'R', 5, 1, 0, 1, 0),
+('DMI', 'InterAmt', 'InterAmt', N'Tiền lãi', 110, 2, 0, 'B', 6, 1, 1, 1, 0),
+('DMI', 'Memo1', 'Memo1', N'Diễn giải', 200, 4, 0, '', 7, 1, 0, 1, 0),
+('DMID', 'RefID', 'RefID', N'Số chứng từ', 90, 4, 0, '', 0, 0, 0, 1, 1),
+('DMID', 'RefDate', 'RefDate', N'Ngày chứng từ', 80, 3, 0, '', 1, 0, 0, 1, 1),
+('DMID', 'DebtObjID', 'DebtObjID', N'Đối tượng', 90, 4, 0, '', 2, 1, 0, 1, 0),
+('DMID', 'ObjectName1', 'ObjectName1', N'Tên đối tượng', 200, 4, 0, '', 3, 1, 0, 1, 0),
+('DMID', 'DueDate', 'DueDate', N'Hạn thanh toán', 80, 3, 0, '', 4, 1, 0, 1, 0),
+('DMID', 'Date1', 'Date1', N'Tính từ', 80, 3, 0, '', 5, 1, 0, 1, 0),
+('DMID', 'Date2', 'Date2', N'Tính đến', 80, 3, 0, '', 6, 1, 0, 1, 0),
+('DMID', 'DebtCalc', 'DebtCalc', N'Số tiền nợ', 110, 2, 0, 'B', 7, 1, 1, 1, 0),
+('DMID', 'InterDay', 'InterDay', N'Số ngày', 90, 1, 0, '', 8, 1, 0, 1, 0),
+('DMID', 'InterRate', 'InterRate', N'Lãi suất', 110, 2, 1, 'R', 9, 1, 0, 1, 0),
+('DMID', 'InterAmt', 'InterAmt', N'Tiền lãi', 110, 2, 1, 'B', 10, 1, 1, 1, 0),
+('DMID', 'TaxAmt', 'TaxAmt', N'Tiền thuế', 110, 2, 1, 'B', 11, 1, 1, 1, 0),
+('DMID', 'Remark1', 'Remark1', N'Diễn giải', 200, 4, 0, '', 12, 1, 0, 1, 0);
 INSERT INTO AP_tblFindBar (FindID, DataFind, DataField, DataType, DataCaption1, DataCaption2, DataFunc, iRow) VALUES
 ('DM', 'RefID', 'RefID', 4, N'Số chứng từ', 'Number', 'Like', 1), ('DM', 'DebtObjID', 'DebtObjID', 4, N'Đối tượng', 'Object', 'Like', 2),
 ('DM', 'DebtAcctID', 'DebtAcctID', 4, N'Tài khoản', 'Account', 'Like', 3), ('DM', 'PeriodID', 'PeriodID', 4, N'Kỳ', 'Period', 'Like', 4),
