@@ -58,7 +58,8 @@ BEGIN
         'a.FaMax, a.FaAcctID, a.DepAcctID, a.UMID, a.iLocked, a.CreatorID, a.CreatedDate, IFNULL(m.BranchID, '''') AS BranchID, ',
         'IFNULL(m.DepartID, '''') AS DepartID, IFNULL(m.ExpAcctID, '''') AS ExpAcctID, m.MoveDate1 ',
         'FROM FA_tblAssetList a LEFT JOIN FA_tblAssetMove m ON m.CardID = a.CardID AND m.MoveDate1 = ',
-        '(SELECT MAX(x.MoveDate1) FROM FA_tblAssetMove x WHERE x.CardID = a.CardID)) A ', IFNULL(`Where`, ''));
+        '(SELECT MAX(x.MoveDate1) FROM FA_tblAssetMove x WHERE x.CardID = a.CardID)) A ',
+        'LEFT JOIN (SELECT y.CardID, MAX(y.BranchID) AS BranchID3 FROM FA_tblAssetMove y GROUP BY y.CardID) F ON F.CardID = A.CardID ', IFNULL(`Where`, ''));
     IF IFNULL(IsDetail, 0) = 0 THEN
         SET @FA_sql = CONCAT(@FA_list, ' ORDER BY A.AssetID');
     ELSE
