@@ -65,11 +65,11 @@ CREATE TABLE FA_tblEntryDetail (
 
 DELIMITER //
 
--- The voucher headers of TransID as the FA screens read them (G in their Where).
+-- The voucher headers of TransID as the FA screens read them (G in their Where; A.iSPC for a non-administrator's).
 CREATE PROCEDURE FA_pEntry_Find(IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
     SET @FA_sql = CONCAT('SELECT G.* FROM (',
-        'SELECT e.MRowID, e.DocumentID, e.DocumentDate, f.DebtDate, e.Memo1, e.Memo2, e.ObjectID, IFNULL(o.ObjectName1, '''') AS ObjectName1, ',
+        'SELECT e.MRowID, e.DocumentID, e.DocumentDate, DATE_FORMAT(e.DocumentDate, ''%Y/%m'') AS PeriodID, f.DebtDate, e.Memo1, e.Memo2, e.ObjectID, IFNULL(o.ObjectName1, '''') AS ObjectName1, ',
         'IFNULL(f.DebtObjID, '''') AS DebtObjID, IFNULL(f.StaffID, '''') AS StaffID, IFNULL(f.PaymentID, '''') AS PaymentID, ',
         'IFNULL(f.DebtAcctID, '''') AS DebtAcctID, IFNULL(f.VatAcctID, '''') AS VatAcctID, IFNULL(f.TaxImpAcctID, '''') AS TaxImpAcctID, ',
         'IFNULL(f.VatImpAcctID, '''') AS VatImpAcctID, IFNULL(f.EcsAcctID, '''') AS EcsAcctID, e.ProjID, IFNULL(f.JobID, '''') AS JobID, ',
@@ -87,7 +87,9 @@ BEGIN
         'LEFT JOIN FA_tblEntry f ON f.MRowID = e.MRowID ',
         'LEFT JOIN GA_tblEntryDev v ON v.MRowID = e.MRowID AND v.SessionID = '''' ',
         'LEFT JOIN CL_tblObjectList o ON o.ObjectID = e.ObjectID ',
-        'WHERE e.TransID = ?) G ', IFNULL(`Where`, ''),
+        'WHERE e.TransID = ?) G ',
+        'JOIN (SELECT x.MRowID, IFNULL(m.iSPC, 0) AS iSPC FROM GA_tblEntry x LEFT JOIN AD_tblMenuAllow m ',
+        'ON m.UserID = x.CreatorID AND m.BranchID = x.BranchID AND m.MenuID = x.TransID) A ON A.MRowID = G.MRowID ', IFNULL(`Where`, ''),
         ' ORDER BY G.DocumentDate, G.DocumentID');
     PREPARE FA_stmt FROM @FA_sql;
     EXECUTE FA_stmt USING TransID;
