@@ -18,7 +18,7 @@ CREATE TABLE EM_tblWork (
     CycleDay    DECIMAL(18,2) NOT NULL DEFAULT 0,
     CycleHour   DECIMAL(18,2) NOT NULL DEFAULT 0,
     iAlert      INT           NOT NULL DEFAULT 0,
-    iWork       TINYINT       NOT NULL DEFAULT 0,
+    iWork       INT           NOT NULL DEFAULT 0,
     Symbol      VARCHAR(20)   NOT NULL DEFAULT '',
     IsLocked    BOOLEAN       NOT NULL DEFAULT 0,
     CreatorID   VARCHAR(20)   NOT NULL DEFAULT '',
@@ -109,7 +109,7 @@ END //
 
 -- The steps and parts saved under SessionID become the job's, in place of those it had.
 CREATE PROCEDURE EM_spWork_Save(IN WorkID VARCHAR(20), IN WorkName1 VARCHAR(100), IN WorkName2 VARCHAR(100), IN ModelID VARCHAR(25),
-    IN CycleDay DECIMAL(18,2), IN CycleHour DECIMAL(18,2), IN iAlert INT, IN iWork TINYINT, IN Symbol VARCHAR(20), IN IsLocked BOOLEAN,
+    IN CycleDay DECIMAL(18,2), IN CycleHour DECIMAL(18,2), IN iAlert INT, IN iWork INT, IN Symbol VARCHAR(20), IN IsLocked BOOLEAN,
     IN CreatorID VARCHAR(20), IN iSave TINYINT, IN MenuID VARCHAR(10), IN SessionID VARCHAR(20))
 BEGIN
     IF iSave = 2 THEN
