@@ -48,14 +48,16 @@ Public Class EMTests
         Exec("DELETE FROM EM_tblWorkDetail WHERE WorkID = 'T9WK'")
         Exec("DELETE FROM EM_tblWork WHERE WorkID = 'T9WK'")
         Exec("INSERT IGNORE INTO EM_tblService (ServiceID, ServiceName1) VALUES ('T9S1', 'Vệ sinh'), ('T9S2', 'Kiểm tra')")
-        Dim screen = Session.Open("EWL")
-        Session.Press(screen, "btnAdd")
-        Session.Enter(screen, "txtWorkID", "T9WK")
-        Session.Enter(screen, "txtWorkName1", "Bảo dưỡng tháng")
-        Dim work = ListOf(Of EM_clsWork)(screen)
+        Dim work As New EM_clsWork With {.MenuID = "EWL", .iSave = 2}
+        work.ListLoad(" WHERE (WorkID='T9WK')")
+        Dim job = work.ListAdd()
+        job("WorkID") = "T9WK" : job("WorkName1") = "Bảo dưỡng tháng"
+        work.DetailLoad()
+        work.ItemLoad()
         Dim stepRow = work.DetailNew()
         stepRow("ServiceID") = "T9S1" : stepRow("Duration") = 1.5
-        Session.Press(screen, "btnSave")
+        work.SessionID = JS_NewID()
+        Assert.True(work.DetailSave() AndAlso work.ItemSave() AndAlso work.ListSave())
         Assert.Equal(1, CInt(Value("SELECT COUNT(*) FROM EM_tblWorkDetail WHERE WorkID = 'T9WK' AND ServiceID = 'T9S1' AND SessionID = ''")))
 
         ' A second save of the job puts the steps on screen in place of the saved ones.
