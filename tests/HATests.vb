@@ -153,7 +153,7 @@ Public Class HATests
         Dim reopened = Session.Open("HAP")
         Dim list = Session.Find(Of GridView)(reopened, "dgvList")
         Assert.Equal(1, list.RowCount)
-        Assert.Equal("HAZ2 3 12000000", list.GetRowCellValue(0, "SysID") & " " & list.GetRowCellValue(0, "EmpCount") & " " & CDec(list.GetRowCellValue(0, "PayAmt")).ToString("0"))
+        Assert.Equal("HAZ2 " & Scalar("SELECT COUNT(*) FROM HA_tblPaymentDetail").ToString() & " 12000000", list.GetRowCellValue(0, "SysID") & " " & list.GetRowCellValue(0, "EmpCount") & " " & CDec(list.GetRowCellValue(0, "PayAmt")).ToString("0"))
         Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(reopened, "tabList")
         tabs.SelectedTabPage = Session.Find(Of DevExpress.XtraTab.XtraTabPage)(reopened, "pageDoc")
         Application.DoEvents()

@@ -276,6 +276,8 @@ Public Class ReportTests
 
     ''' <summary>Answers a file dialog with this file, as a user typing its name and pressing Open or Save.</summary>
     Private Shared Function ChooseFile(file As String) As IDisposable
+        ' Mono's dialog opens in the desktop folder when it has no last folder, and stops on a message when that folder is missing.
+        IO.Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.Desktop, Environment.SpecialFolderOption.DoNotVerify))
         Return WhenShown(Of Form)(Sub(dialog)
                                       dialog.Controls.OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown AndAlso c.GetType() Is GetType(ComboBox)).Text = file
                                       dialog.Controls.OfType(Of Button).First(Function(b) b.Text = "Open" OrElse b.Text = "Save").PerformClick()
