@@ -134,3 +134,76 @@ BEGIN
 END //
 
 DELIMITER ;
+
+DELIMITER //
+
+-- HS98/HS99 (and HA's HA_frmMaster2_Calc): each employee of the branch, departments and employee picked who works in the period gets
+-- his results for it, replacing those of an earlier run (the allowance run's Allowance stays). From HR: the salary record in force at
+-- the period's end (basic, insurance and bonus pay, standard days iDayStd, 26 when none, the insurance and tax flags and the PIT table),
+-- the days employed in the period (from entry or to leaving, on the standard days), the dependants for tax (HR_tblEmpFamily.IsPIT);
+-- from HI's setup the employee's shares of the insurance, on the insurance pay up to each cap; from HS's own slips the advances paid
+-- and the loan repayments of the period. Net pay RemainAmt = income - insurance - union fee - income tax - advances.
+CREATE PROCEDURE HS_spMaster_Calc(IN SessionID VARCHAR(20), IN BranchID VARCHAR(10), IN DepartID VARCHAR(50), IN PeriodID VARCHAR(10),
+    IN EmpID VARCHAR(20), IN UserID VARCHAR(20))
+BEGIN
+    DECLARE vDate1 DATE DEFAULT CURDATE();
+    DECLARE vDate2 DATE DEFAULT CURDATE();
+    DECLARE vDays INT DEFAULT 1;
+    SELECT p.Date1, p.Date2 INTO vDate1, vDate2 FROM AD_tblPeriodList p WHERE p.PeriodID = PeriodID;
+    SET vDays = DATEDIFF(vDate2, vDate1) + 1;
+    CALL HR_spEmpList_OnDate(vDate2);
+    DROP TEMPORARY TABLE IF EXISTS HS_tmpCalc;
+    CREATE TEMPORARY TABLE HS_tmpCalc AS
+    SELECT e.EmpRowID, r.SalaryBasic, r.SalaryInsur, r.SalaryBonus, IF(r.iDayStd > 0, r.iDayStd, 26) AS DayStd, r.IsPIT, r.IsSI, r.IsHI, r.IsJL,
+           r.IsUF, r.PITID,
+           (DATEDIFF(LEAST(vDate2, IFNULL((SELECT MIN(q.Date1) - INTERVAL 1 DAY FROM HR_tblEmpQuit q WHERE q.EmpRowID = e.EmpRowID AND q.iPause = 0
+                                             AND q.Date1 > vDate1), vDate2)),
+                     GREATEST(vDate1, IFNULL(e.EnterDate, vDate1))) + 1) AS DaysIn,
+           (SELECT COUNT(*) FROM HR_tblEmpFamily f WHERE f.EmpRowID = e.EmpRowID AND f.IsPIT) AS Dependants
+      FROM HR_tmpEmp e
+      JOIN HR_tblEmpSalary r ON r.RowID = (SELECT r2.RowID FROM HR_tblEmpSalary r2 WHERE r2.EmpRowID = e.EmpRowID AND r2.Date1 <= vDate2
+                                           ORDER BY r2.Date1 DESC LIMIT 1)
+     WHERE e.BranchID3 LIKE HR_fnLike(BranchID) AND e.DepartID3 LIKE HR_fnLike(DepartID) AND e.EmpID LIKE HR_fnLike(EmpID)
+       AND IFNULL(e.EnterDate, vDate1) <= vDate2
+       AND NOT EXISTS (SELECT 1 FROM HR_tblEmpQuit q WHERE q.EmpRowID = e.EmpRowID AND q.iPause = 0 AND q.Date1 <= vDate1);
+    DROP TEMPORARY TABLE IF EXISTS HR_tmpEmp;
+    ALTER TABLE HS_tmpCalc ADD WorkDayO DECIMAL(18,2) NOT NULL DEFAULT 0, ADD SalaryAmt1 DECIMAL(18,2) NOT NULL DEFAULT 0,
+        ADD BonusAmt DECIMAL(18,2) NOT NULL DEFAULT 0, ADD InsurAmt DECIMAL(18,2) NOT NULL DEFAULT 0, ADD UnionAmt DECIMAL(18,2) NOT NULL DEFAULT 0,
+        ADD AdvanceAmt DECIMAL(18,2) NOT NULL DEFAULT 0;
+    UPDATE HS_tmpCalc c SET c.WorkDayO = IF(c.DaysIn >= vDays, c.DayStd, ROUND(c.DayStd * GREATEST(c.DaysIn, 0) / vDays, 1));
+    UPDATE HS_tmpCalc c
+      LEFT JOIN HI_tblSetup h ON TRUE
+       SET c.SalaryAmt1 = ROUND(c.SalaryBasic * c.WorkDayO / c.DayStd, 0), c.BonusAmt = ROUND(c.SalaryBonus * c.WorkDayO / c.DayStd, 0),
+           c.InsurAmt = ROUND(IF(c.IsSI, LEAST(c.SalaryInsur, IFNULL(NULLIF(h.SalaryMaxSI, 0), c.SalaryInsur)) * IFNULL(h.PercentSI1, 0) / 100, 0)
+                            + IF(c.IsHI, LEAST(c.SalaryInsur, IFNULL(NULLIF(h.SalaryMaxHI, 0), c.SalaryInsur)) * IFNULL(h.PercentHI1, 0) / 100, 0)
+                            + IF(c.IsJL, LEAST(c.SalaryInsur, IFNULL(NULLIF(h.SalaryMaxJL, 0), c.SalaryInsur)) * IFNULL(h.PercentJL1, 0) / 100, 0), 0),
+           c.UnionAmt = ROUND(IF(c.IsUF, LEAST(c.SalaryInsur, IFNULL(NULLIF(h.SalaryMaxUF, 0), c.SalaryInsur)) * IFNULL(h.PercentUF1, 0) / 100, 0), 0),
+           c.AdvanceAmt = (SELECT IFNULL(SUM(d.Amount), 0) FROM HS_tblPaymentDetail d JOIN HS_tblPayment p ON p.MRowID = d.MRowID
+                            WHERE d.SessionID = '' AND d.EmpRowID = c.EmpRowID AND p.PeriodID = PeriodID AND p.IsAdvance)
+                        + (SELECT IFNULL(SUM(d.PayAmt), 0) FROM HS_tblLoanDetail d JOIN HS_tblLoan l ON l.MRowID = d.MRowID
+                            WHERE d.SessionID = '' AND d.EmpRowID = c.EmpRowID AND l.PeriodID = PeriodID);
+    DELETE s FROM HS_tblSalary s WHERE s.PeriodID = PeriodID AND s.Allowance = 0 AND s.EmpRowID IN (SELECT c.EmpRowID FROM HS_tmpCalc c);
+    INSERT INTO HS_tblSalary (PeriodID, EmpRowID, SalaryBasic, SalaryInsur, SalaryBonus, WorkDayO, SalaryAmt1, SalaryAmt, BonusAmt, InsurAmt, UnionAmt,
+                              AdvanceAmt)
+    SELECT PeriodID, c.EmpRowID, c.SalaryBasic, c.SalaryInsur, c.SalaryBonus, c.WorkDayO, c.SalaryAmt1, c.SalaryAmt1, c.BonusAmt, c.InsurAmt,
+           c.UnionAmt, c.AdvanceAmt
+      FROM HS_tmpCalc c
+    ON DUPLICATE KEY UPDATE SalaryBasic = VALUES(SalaryBasic), SalaryInsur = VALUES(SalaryInsur), SalaryBonus = VALUES(SalaryBonus),
+        WorkDayO = VALUES(WorkDayO), WorkDayB = 0, OffDay2 = 0, SalaryAmt1 = VALUES(SalaryAmt1), SalaryAmt2 = 0, SalaryAmt = VALUES(SalaryAmt),
+        BonusAmt = VALUES(BonusAmt), InsurAmt = VALUES(InsurAmt), UnionAmt = VALUES(UnionAmt), AdvanceAmt = VALUES(AdvanceAmt);
+    UPDATE HS_tblSalary s JOIN HS_tmpCalc c ON c.EmpRowID = s.EmpRowID
+      LEFT JOIN HI_tblPITTable t ON t.PITID = c.PITID
+       SET s.IncomeAmt1 = s.SalaryAmt + s.Allowance + s.BonusAmt,
+           s.IncomeAmt2 = IF(c.IsPIT, GREATEST(s.SalaryAmt + s.Allowance + s.BonusAmt - s.InsurAmt - IFNULL(t.AmtDed1, 0)
+                                               - c.Dependants * IFNULL(t.AmtDed2, 0), 0), 0)
+     WHERE s.PeriodID = PeriodID;
+    UPDATE HS_tblSalary s JOIN HS_tmpCalc c ON c.EmpRowID = s.EmpRowID
+       SET s.AmountPIT = IF(c.IsPIT, HI_fnPIT(c.PITID, s.IncomeAmt2), 0)
+     WHERE s.PeriodID = PeriodID;
+    UPDATE HS_tblSalary s JOIN HS_tmpCalc c ON c.EmpRowID = s.EmpRowID
+       SET s.RemainAmt = s.IncomeAmt1 - s.InsurAmt - s.UnionAmt - s.AmountPIT - s.AdvanceAmt
+     WHERE s.PeriodID = PeriodID;
+    DROP TEMPORARY TABLE IF EXISTS HS_tmpCalc;
+END //
+
+DELIMITER ;
