@@ -153,6 +153,7 @@ BEGIN
     DELETE d FROM HS_tblPaymentDetail d WHERE d.SessionID = SessionID AND d.MRowID = '';
 END //
 
+-- The slip in hand (the screen passes its key) with its lines, as z<OutputName>_HS_prtPayment.
 CREATE PROCEDURE HS_prtPayment(IN MRowID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
     DROP TEMPORARY TABLE IF EXISTS HR_tmpOut;
@@ -162,7 +163,7 @@ BEGIN
       FROM HS_tblPayment p
       JOIN HS_tblPaymentDetail d ON d.MRowID = p.MRowID AND d.SessionID = ''
       LEFT JOIN HR_tblEmpList e ON e.EmpRowID = d.EmpRowID
-     WHERE p.MRowID IN (SELECT s.MRowID FROM CZ_tblSelectedList s WHERE s.SessionID = MRowID)
+     WHERE p.MRowID = MRowID
      ORDER BY p.MRowID, e.EmpID;
     CALL HR_spOutput(OutputName, 'HS_prtPayment', FALSE);
 END //
@@ -201,7 +202,7 @@ BEGIN
     DROP TEMPORARY TABLE IF EXISTS HR_tmpEmp;
     DELETE t FROM HS_tmpPay t WHERE t.Amount <= 0;
     DROP TEMPORARY TABLE IF EXISTS HS_tmpPayB;
-    CREATE TEMPORARY TABLE HS_tmpPayB AS SELECT DISTINCT t.BranchID, LEFT(REPLACE(UUID(), '-', ''), 20) AS MRowID FROM HS_tmpPay t;
+    CREATE TEMPORARY TABLE HS_tmpPayB AS SELECT DISTINCT t.BranchID, CAST('' AS CHAR(20)) AS MRowID FROM HS_tmpPay t;
     UPDATE HS_tmpPayB b SET b.MRowID = LEFT(REPLACE(UUID(), '-', ''), 20);
     INSERT INTO HS_tblPayment (MRowID, BranchID, DepartID, PeriodID, IsAdvance, Memo1, Memo2, CreatorID)
     SELECT b.MRowID, b.BranchID, '', PeriodID, IFNULL(IsAdvance, FALSE), IF(IsAdvance, N'Tạm ứng lương', N'Thanh toán lương'), CONCAT('Calc:', MenuID),

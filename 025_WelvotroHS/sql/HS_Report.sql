@@ -12,7 +12,7 @@ BEGIN
     CALL HR_spEmpList_OnDate(vDate2);
     DROP TEMPORARY TABLE IF EXISTS HS_tmpRows;
     CREATE TEMPORARY TABLE HS_tmpRows AS
-    SELECT e.BranchID3 AS BranchID, e.DepartID3 AS DepartID, e.DepartName, e.EmpRowID, e.EmpID, e.EmpName, e.JobTitleName1,
+    SELECT e.BranchID3 AS BranchID, e.DepartID3 AS DepartID, e.DepartName, e.EmpID, e.EmpName, e.JobTitleName1,
            IFNULL(x.SexName1, '') AS SexName1, IFNULL(o.ObjectName1, '') AS ObjectName1, p.Date2 AS Workdate, s.*
       FROM HS_tblSalary s
       JOIN AD_tblPeriodList p ON p.PeriodID = s.PeriodID

@@ -1,0 +1,284 @@
+Imports DevExpress.XtraGrid.Views.Grid
+
+' HS's salary screens: the salary run (HS99) on HR's employees and salary records, the advance (HS93), payment (HSP) and
+' year-end bonus (HS95) runs and slips on its results, the allowance (HSA/HSG), loan (HSL) and advance amount (HSV) screens, and
+' the reports on them. Employees, their jobs and salary records are put in as rows.
+<Collection("Program")>
+Public Class HSTests
+    Private Shared Sub Exec(sql As String)
+        With JS_SVR
+            .SqlCmdType = CommandType.Text
+            .SqlText = sql
+            .SqlParaClear()
+            .ExecNonTrans()
+        End With
+    End Sub
+
+    Private Shared Function Scalar(sql As String) As Object
+        With JS_SVR
+            .SqlCmdType = CommandType.Text
+            .SqlText = sql
+            .SqlParaClear()
+            Return .ReturnDataTable().Rows(0)(0)
+        End With
+    End Function
+
+    Private Shared Function Amount(table As String, column As String, where As String) As String
+        Return CDec(Scalar("SELECT IFNULL(SUM(" & column & "), 0) FROM " & table & " WHERE " & where)).ToString("0")
+    End Function
+
+    ' Branch CN01, department HSTD: HST1 from before the period on 10,000,000 basic and 5,000,000 insurance pay, with social, health
+    ' and unemployment insurance and tax on table HSTP (10 % of all, no deduction); HST2 entering on the period's 16th day on
+    ' 6,500,000, no insurance or tax. No results, slips or loans.
+    Private Shared Sub Staff()
+        For Each t In {"HS_tblPaymentDetail", "HS_tblPayment", "HS_tblLoanDetail", "HS_tblLoan", "HS_tblBonusYearDetail", "HS_tblBonusYear",
+                       "HS_tblAllowanceGift", "HS_tblAllowanceDetail", "HS_tblAllowance"}
+            Exec("DELETE FROM " & t)
+        Next
+        Exec("DELETE FROM HS_tblSalary WHERE EmpRowID LIKE 'HST%'")
+        For Each t In {"HR_tblEmpJob", "HR_tblEmpSalary", "HR_tblEmpList"}
+            Exec("DELETE FROM " & t & " WHERE EmpRowID LIKE 'HST%'")
+        Next
+        Exec("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, IsDepartment) VALUES ('HSTD', 'Bộ phận thử', 1)")
+        Exec("REPLACE INTO HI_tblPITTable (PITID, PITName1) VALUES ('HSTP', 'Thuế thử')")
+        Exec("DELETE FROM HI_tblPITTableDetail WHERE PITID = 'HSTP'")
+        Exec("INSERT INTO HI_tblPITTableDetail (PITID, Income1, Income2, LevelPer) VALUES ('HSTP', 0, 0, 10)")
+        Dim d1 = "(SELECT p.Date1 FROM AD_tblPeriodList p WHERE p.PeriodID = '" & JS_PeriodID & "')"
+        Exec("INSERT INTO HR_tblEmpList (EmpRowID, EmpID, EmpName, EnterDate) VALUES ('HST1', 'HST1', 'Nhân viên 1', '2025-01-01')")
+        Exec("INSERT INTO HR_tblEmpList (EmpRowID, EmpID, EmpName, EnterDate) SELECT 'HST2', 'HST2', 'Nhân viên 2', " & d1 & " + INTERVAL 15 DAY")
+        For Each e In {"HST1", "HST2"}
+            Exec("INSERT INTO HR_tblEmpJob (RowID, EmpRowID, BranchID, DepartID, Date1) VALUES ('" & e & "', '" & e & "', 'CN01', 'HSTD', '2025-01-01')")
+        Next
+        Exec("INSERT INTO HR_tblEmpSalary (RowID, EmpRowID, Date1, iDayStd, SalaryBasic, SalaryInsur, IsSI, IsHI, IsJL, IsPIT, PITID) VALUES " &
+             "('HST1', 'HST1', '2025-01-01', 26, 10000000, 5000000, 1, 1, 1, 1, 'HSTP'), ('HST2', 'HST2', '2025-01-01', 26, 6500000, 0, 0, 0, 0, 0, '')")
+    End Sub
+
+    Private Shared Sub OnDialog(Of T As Form)(work As Action(Of T), open As Action)
+        Dim failed As Exception = Nothing
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   Dim f = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible)
+                                   If f Is Nothing Then Return
+                                   timer.Stop()
+                                   Try
+                                       work(f)
+                                   Catch ex As Exception
+                                       failed = ex
+                                   End Try
+                                   If f.Visible AndAlso f.Modal AndAlso f.DialogResult = DialogResult.None Then f.DialogResult = DialogResult.Cancel
+                               End Sub
+        timer.Start()
+        open()
+        timer.Dispose()
+        If failed IsNot Nothing Then Throw failed
+    End Sub
+
+    ' Runs a calculation dialog from the menu as the user does: Thực hiện, then closed.
+    Private Shared Sub Run(Of T As Form)(code As String, Optional before As Action(Of T) = Nothing)
+        OnDialog(Of T)(Sub(f)
+                           If before IsNot Nothing Then before(f)
+                           Session.Press(f, "btnPrint")
+                       End Sub, Sub() Welvotro.AP.AP_Menu.MenuMdi(New JS_MenuAllow With {.MenuID = code}))
+    End Sub
+
+    Private Shared Sub Tools(screen As Form)
+        Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabDetail")
+        tabs.GetType().GetMethod("RaiseHeaderButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(tabs, {tabs.CustomHeaderButtons(0)})
+    End Sub
+
+    Private Shared Function Cells(grid As GridView, column As String) As String
+        ' Other tests' employees may share the branch: only this class's (HST…) are read.
+        Return String.Join(" ", Enumerable.Range(0, grid.RowCount).Where(Function(i) CStr(grid.GetRowCellValue(i, "EmpID")).StartsWith("HST")).
+                           Select(Function(i) grid.GetRowCellValue(i, "EmpID") & "=" & CDec(grid.GetRowCellValue(i, column)).ToString("0")))
+    End Function
+
+    Private Shared Function DocPage(screen As Form) As Form
+        Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabList").SelectedTabPage = Session.Find(Of DevExpress.XtraTab.XtraTabPage)(screen, "pageDoc")
+        Application.DoEvents()
+        Return screen
+    End Function
+
+    ' HS99: HST1 earns his basic pay, less 10.5 % of his insurance pay, 10 % tax on the rest and the advance slip of the period;
+    ' HST2, entering mid-period, earns his days' share of the standard 26 and pays nothing else. The monthly summary (HS31) shows it.
+    <Fact>
+    Public Sub MasterCalc_PaysTheDaysLessInsuranceTaxAndAdvances()
+        Staff()
+        Exec("INSERT INTO HS_tblPayment (MRowID, BranchID, PeriodID, IsAdvance) VALUES ('HSTA', 'CN01', '" & JS_PeriodID & "', 1)")
+        Exec("INSERT INTO HS_tblPaymentDetail (MRowID, EmpRowID, Amount) VALUES ('HSTA', 'HST1', 2000000)")
+        Run(Of Welvotro.HS.HS_frmMaster_Calc)("HS99", Sub(f) Session.Enter(f, "chkIsCheck", False))
+        Dim p = CType(Scalar("SELECT CONCAT(p.Date1, '|', p.Date2) FROM AD_tblPeriodList p WHERE p.PeriodID = '" & JS_PeriodID & "'"), String).Split("|"c)
+        Dim days = (CDate(p(1)) - CDate(p(0))).Days + 1
+        Dim work = Math.Round(26D * (days - 15) / days, 1)
+        Assert.Equal("10000000 525000 947500 2000000 6527500", Amount("HS_tblSalary", "SalaryAmt1", "EmpRowID = 'HST1'") & " " & Amount("HS_tblSalary", "InsurAmt", "EmpRowID = 'HST1'") & " " &
+                     Amount("HS_tblSalary", "AmountPIT", "EmpRowID = 'HST1'") & " " & Amount("HS_tblSalary", "AdvanceAmt", "EmpRowID = 'HST1'") & " " & Amount("HS_tblSalary", "RemainAmt", "EmpRowID = 'HST1'"))
+        Assert.Equal(Math.Round(6500000D * work / 26).ToString("0"), Amount("HS_tblSalary", "RemainAmt", "EmpRowID = 'HST2'"))
+        Dim report = Session.Open("HS31")
+        Session.Press(report, "btnGrid")
+        Assert.Equal("HST1=6527500 HST2=" & Math.Round(6500000D * work / 26).ToString("0"), Cells(Session.Find(Of GridView)(report, "dgbGrid"), "RemainAmt"))
+    End Sub
+
+    ' HSV then HS93: the advance amount set for HST1 is what the advance run pays him; HST2, with none, gets his basic pay's share
+    ' up to the advance date (the period's end) at 100 %, rounded to thousands. A second run replaces the first's slip.
+    <Fact>
+    Public Sub Advance_PaysTheAmountSetOrTheShareEarned()
+        Staff()
+        Dim screen = Session.Open("HSV")
+        Session.Press(screen, "btnFind")
+        Dim grid = Session.Find(Of GridView)(screen, "dgvList")
+        Session.Press(screen, "btnEdit")
+        grid.SetRowCellValue(Enumerable.Range(0, grid.RowCount).Single(Function(i) CStr(grid.GetRowCellValue(i, "EmpID")) = "HST1"), "AdvanceAmt", 2500000D)
+        Session.Press(screen, "btnSave")
+        Assert.Equal("2500000", Amount("HR_tblEmpSalary", "AdvanceAmt", "EmpRowID = 'HST1'"))
+        Dim p = CType(Scalar("SELECT CONCAT(p.Date1, '|', p.Date2) FROM AD_tblPeriodList p WHERE p.PeriodID = '" & JS_PeriodID & "'"), String).Split("|"c)
+        For i = 1 To 2
+            Run(Of Welvotro.HS.HS_frmAdvance_Calc)("HS93", Sub(f) Session.Enter(f, "cldDate", CDate(p(1))))
+        Next
+        Dim days = (CDate(p(1)) - CDate(p(0))).Days + 1
+        Assert.Equal("2500000", Amount("HS_tblPaymentDetail", "Amount", "EmpRowID = 'HST1'"))
+        Assert.Equal(Math.Round(6500000D * (days - 15) / days / 1000) * 1000, CDec(Amount("HS_tblPaymentDetail", "Amount", "EmpRowID = 'HST2'")))
+        Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM HS_tblPayment WHERE IsAdvance")))
+    End Sub
+
+    ' HSP: the branch's employees come in with their net pay less what was paid already, the slip saves, comes back on reopening,
+    ' prints and is deleted with its lines.
+    <Fact>
+    Public Sub Payment_TakesNetPayLessPaidSavesReopensPrintsAndDeletes()
+        Staff()
+        Exec("INSERT INTO HS_tblSalary (PeriodID, EmpRowID, RemainAmt) VALUES ('" & JS_PeriodID & "', 'HST1', 5000000), ('" & JS_PeriodID & "', 'HST2', 3000000)")
+        Exec("INSERT INTO HS_tblPayment (MRowID, BranchID, PeriodID) VALUES ('HSTP', 'CN01', '" & JS_PeriodID & "')")
+        Exec("INSERT INTO HS_tblPaymentDetail (MRowID, EmpRowID, Amount) VALUES ('HSTP', 'HST2', 1000000)")
+        Dim screen = Session.Open("HSP")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "cmbDepartID", "HSTD")
+        Session.Enter(screen, "cmbBranchID", "CN01")
+        Tools(screen)
+        Session.Press(screen, "btnGet")
+        Assert.Equal("HST1=5000000 HST2=2000000", Cells(Session.Find(Of GridView)(screen, "dgvDetail"), "Amount"))
+        Using Session.Answer(DialogResult.Cancel)
+            Session.Press(screen, "btnSave")
+        End Using
+        Dim reopened = Session.Open("HSP")
+        Dim list = Session.Find(Of GridView)(reopened, "dgvList")
+        Dim row = Enumerable.Range(0, list.RowCount).Single(Function(i) CStr(list.GetRowCellValue(i, "MRowID")) <> "HSTP")
+        Assert.Equal("7000000", CDec(list.GetRowCellValue(row, "Amount")).ToString("0"))
+        list.FocusedRowHandle = row
+        Assert.Equal("HST1=5000000 HST2=2000000", Cells(Session.Find(Of GridView)(DocPage(reopened), "dgvDetail"), "Amount"))
+        Session.Press(reopened, "btnPrint")
+        Assert.Equal(2L, CLng(Scalar("SELECT COUNT(*) FROM `z" & JS_OutputName & "_HS_prtPayment`")))
+        Using Session.Answer(DialogResult.Yes)
+            Session.Press(reopened, "btnDel")
+        End Using
+        Assert.Equal("1000000", Amount("HS_tblPaymentDetail", "Amount", "TRUE"))
+    End Sub
+
+    ' HSA: the kind's fixed amount comes in for each employee of the branch, the batch saves and comes back on reopening; the
+    ' allowance run (HS92) then puts it into the results.
+    <Fact>
+    Public Sub Allowance_TakesTheKindsAmountSavesAndReopens()
+        Staff()
+        Exec("REPLACE INTO HR_tblAllowance (AllowanceID, AllowanceName1, BranchID, AmtTitular) VALUES ('HSTK', 'Phụ cấp thử', 'CN01', 300000)")
+        Dim screen = Session.Open("HSA")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "cmbBranchID", "CN01")
+        Session.Enter(screen, "cmbAllowanceID", "HSTK")
+        Tools(screen)
+        Session.Press(screen, "btnLoad")
+        Assert.Equal("HST1=300000 HST2=300000", Cells(Session.Find(Of GridView)(screen, "dgvDetail"), "Amount"))
+        Session.Press(screen, "btnSave")
+        Dim reopened = Session.Open("HSA")
+        Dim list = Session.Find(Of GridView)(reopened, "dgvList")
+        Assert.Equal("HSTK HSA", list.GetRowCellValue(0, "AllowanceID") & " " & list.GetRowCellValue(0, "MenuID"))
+        Assert.Equal("HST1=300000 HST2=300000", Cells(Session.Find(Of GridView)(DocPage(reopened), "dgvDetail"), "Amount"))
+        Assert.Equal(0, Session.Find(Of GridView)(Session.Open("HSG"), "dgvList").RowCount)
+    End Sub
+
+    ' HSG: goods worth less than the allowance are refused with the employees they fall short for, and nothing is saved.
+    <Fact>
+    Public Sub AllowanceGoods_WorthLessThanTheAllowanceAreRefused()
+        Staff()
+        Exec("REPLACE INTO HR_tblAllowance (AllowanceID, AllowanceName1, BranchID, AmtTitular) VALUES ('HSTK', 'Phụ cấp thử', 'CN01', 300000)")
+        Dim screen = Session.Open("HSG")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "cmbBranchID", "CN01")
+        Session.Enter(screen, "cmbAllowanceID", "HSTK")
+        Tools(screen)
+        Session.Press(screen, "btnLoad")
+        Tools(screen)
+        Session.Press(screen, "btnGift")
+        Dim gifts = Session.Find(Of GridView)(screen, "dgvGift")
+        Assert.Equal("HST1=300000 HST2=300000", Cells(gifts, "GiftAmt"))
+        gifts.SetRowCellValue(Enumerable.Range(0, gifts.RowCount).Single(Function(i) CStr(gifts.GetRowCellValue(i, "EmpID")) = "HST2"), "GiftQty", 0.5D)
+        Dim shown As String = Nothing
+        OnDialog(Of Welvotro.AP.AP_frmShowData)(Sub(f) shown = Cells(Session.Find(Of GridView)(f, "dgbData"), "DiffAmt"), Sub() Session.Press(screen, "btnSave"))
+        Assert.Equal("HST2=150000", shown)
+        Assert.Equal(0L, CLng(Scalar("SELECT COUNT(*) FROM HS_tblAllowance")))
+    End Sub
+
+    ' HSL then HS82: a loan and a repayment saved on two slips leave the balance; the next period's slip gets the balance as its
+    ' repayment, and the salary run takes it off the pay.
+    <Fact>
+    Public Sub Loan_KeepsTheBalanceAndTheSalaryRunTakesTheRepayment()
+        Staff()
+        Exec("REPLACE INTO HR_tblAllowance (AllowanceID, AllowanceName1, BranchID) VALUES ('HSTK', 'Khấu trừ thử', 'CN01')")
+        Dim prev = CStr(Scalar("SELECT MAX(p.PeriodID) FROM AD_tblPeriodList p WHERE p.iPeriodic = 1 AND p.PeriodID < '" & JS_PeriodID & "'"))
+        Dim screen = Session.Open("HSL")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "cmbDepartID", "HSTD")
+        Session.Enter(screen, "cmbBranchID", "CN01")
+        Session.Enter(screen, "cmbPeriodID", prev)
+        Session.Enter(screen, "cmbAllowanceID", "HSTK")
+        Dim lines = CType(Session.Find(Of Control)(screen, "dgcDetail"), DevExpress.XtraGrid.GridControl).DataSource
+        Dim line = CType(lines, DataTable).Rows.Add()
+        line("EmpRowID") = "HST1" : line("EmpID") = "HST1" : line("LoanAmt") = 3000000D : line("PayAmt") = 1000000D : line("PeriodID1") = prev
+        Session.Press(screen, "btnSave")
+        Assert.Equal("3000000 1000000", Amount("HS_tblLoanDetail", "LoanAmt", "TRUE") & " " & Amount("HS_tblLoanDetail", "PayAmt", "TRUE"))
+        Dim report = Session.Open("HS82")
+        Session.Press(report, "btnGrid")
+        Assert.Equal("HST1=2000000", Cells(Session.Find(Of GridView)(report, "dgbGrid"), "CloseAmt"))
+        Dim loans As New Welvotro.HS.HS_clsLoan
+        loans.ListLoad("")
+        loans.ListAdd()("BranchID") = "CN01"
+        loans.Detail_Get()
+        Assert.Equal("2000000", CDec(loans.DetailData.Rows(0)("PayAmt")).ToString("0"))
+        Exec("INSERT INTO HS_tblLoan (MRowID, BranchID, PeriodID) VALUES ('HSTL', 'CN01', '" & JS_PeriodID & "')")
+        Exec("INSERT INTO HS_tblLoanDetail (MRowID, EmpRowID, PayAmt) VALUES ('HSTL', 'HST1', 2000000)")
+        Run(Of Welvotro.HS.HS_frmMaster_Calc)("HS99", Sub(f) Session.Enter(f, "chkIsCheck", False))
+        Assert.Equal("2000000", Amount("HS_tblSalary", "AdvanceAmt", "EmpRowID = 'HST1' AND PeriodID = '" & JS_PeriodID & "'"))
+    End Sub
+
+    ' HS95 then HS69: each employee's monthly time pay of the year, its average over the months paid and the bonus at the rate.
+    <Fact>
+    Public Sub BonusYear_AveragesTheMonthsPaidAndPaysTheRate()
+        Staff()
+        Dim year = CStr(Today.Year)
+        Exec("INSERT INTO HS_tblSalary (PeriodID, EmpRowID, SalaryAmt1, Allowance) VALUES ('" & year & "/01', 'HST1', 9000000, 500000), ('" & year & "/02', 'HST1', 11000000, 0), ('" &
+             year & "/02', 'HST2', 6000000, 0)")
+        Run(Of Welvotro.HS.HS_frmBonusYear_Calc)("HS95")
+        Dim report = Session.Open("HS69")
+        Session.Press(report, "btnGrid")
+        Dim grid = Session.Find(Of GridView)(report, "dgvView")
+        Assert.Equal("HST1=10000000 HST2=6000000", Cells(grid, "SalaryAVG"))
+        Assert.Equal("HST1=10000000 HST2=6000000", Cells(grid, "BonusAmt"))
+        Assert.Equal("HST1=9000000", Cells(grid, "SalaryAmt01").Split(" "c)(0))
+    End Sub
+
+    ' The reports on the results and slips of the period: time pay (HS33), pay slip (HS36), what was paid (HS37) and is owed (HS40),
+    ' the cost (HS87) and the make-up (HS89) of pay.
+    <Theory>
+    <InlineData("HS33", "SalaryAmt", "HST1=9000000 HST2=4000000")>
+    <InlineData("HS36", "RemainAmt", "HST1=6000000 HST2=4000000")>
+    <InlineData("HS37", "PayAmtT", "HST1=2500000")>
+    <InlineData("HS40", "DebtAmt", "HST1=5500000 HST2=4000000")>
+    <InlineData("HS87", "SalaryExp", "HST1=10650000 HST2=4000000")>
+    <InlineData("HS89", "IncomeAmt1", "HST1=9500000 HST2=4000000")>
+    Public Sub SalaryReports_ShowThePeriodsResults(code As String, column As String, expected As String)
+        Staff()
+        Exec("INSERT INTO HS_tblSalary (PeriodID, EmpRowID, SalaryInsur, SalaryAmt1, SalaryAmt, Allowance, IncomeAmt1, AdvanceAmt, RemainAmt) VALUES ('" & JS_PeriodID &
+             "', 'HST1', 5000000, 9000000, 9000000, 500000, 9500000, 2000000, 6000000), ('" & JS_PeriodID & "', 'HST2', 0, 4000000, 4000000, 0, 4000000, 0, 4000000)")
+        Exec("INSERT INTO HS_tblPayment (MRowID, BranchID, PeriodID, IsAdvance, BankObjID) VALUES ('HSTP', 'CN01', '" & JS_PeriodID & "', 1, 'B')")
+        Exec("INSERT INTO HS_tblPaymentDetail (MRowID, EmpRowID, Amount) VALUES ('HSTP', 'HST1', 2500000)")
+        Dim screen = Session.Open(code)
+        Session.Press(screen, "btnGrid")
+        Assert.Equal(expected, Cells(Session.Find(Of GridView)(screen, "dgbGrid"), column))
+    End Sub
+End Class
