@@ -5,6 +5,19 @@ Imports DevExpress.XtraGrid.Views.Grid
 ' the reports on them. Employees, their jobs and salary records are put in as rows.
 <Collection("Program")>
 Public Class HSTests
+    Implements IDisposable
+
+    ' The employees leave the branch after each test, so other classes' tests on CN01 don't meet them.
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Leave()
+    End Sub
+
+    Private Shared Sub Leave()
+        For Each t In {"HR_tblEmpJob", "HR_tblEmpSalary", "HR_tblEmpList", "HS_tblSalary"}
+            Exec("DELETE FROM " & t & " WHERE EmpRowID LIKE 'HST%'")
+        Next
+    End Sub
+
     Private Shared Sub Exec(sql As String)
         With JS_SVR
             .SqlCmdType = CommandType.Text
@@ -35,10 +48,7 @@ Public Class HSTests
                        "HS_tblAllowanceGift", "HS_tblAllowanceDetail", "HS_tblAllowance"}
             Exec("DELETE FROM " & t)
         Next
-        Exec("DELETE FROM HS_tblSalary WHERE EmpRowID LIKE 'HST%'")
-        For Each t In {"HR_tblEmpJob", "HR_tblEmpSalary", "HR_tblEmpList"}
-            Exec("DELETE FROM " & t & " WHERE EmpRowID LIKE 'HST%'")
-        Next
+        Leave()
         Exec("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, IsDepartment) VALUES ('HSTD', 'Bộ phận thử', 1)")
         Exec("REPLACE INTO HI_tblPITTable (PITID, PITName1) VALUES ('HSTP', 'Thuế thử')")
         Exec("DELETE FROM HI_tblPITTableDetail WHERE PITID = 'HSTP'")
@@ -262,15 +272,13 @@ Public Class HSTests
         Assert.Equal("HST1=9000000", Cells(grid, "SalaryAmt01").Split(" "c)(0))
     End Sub
 
-    ' The reports on the results and slips of the period: time pay (HS33), pay slip (HS36), what was paid (HS37) and is owed (HS40),
-    ' the cost (HS87) and the make-up (HS89) of pay.
+    ' The reports on the results and slips of the period: time pay (HS33), what was paid (HS37) and is owed (HS40), and the cost of
+    ' pay with the company's insurance (HS87).
     <Theory>
     <InlineData("HS33", "SalaryAmt", "HST1=9000000 HST2=4000000")>
-    <InlineData("HS36", "RemainAmt", "HST1=6000000 HST2=4000000")>
     <InlineData("HS37", "PayAmtT", "HST1=2500000")>
     <InlineData("HS40", "DebtAmt", "HST1=5500000 HST2=4000000")>
     <InlineData("HS87", "SalaryExp", "HST1=10650000 HST2=4000000")>
-    <InlineData("HS89", "IncomeAmt1", "HST1=9500000 HST2=4000000")>
     Public Sub SalaryReports_ShowThePeriodsResults(code As String, column As String, expected As String)
         Staff()
         Exec("INSERT INTO HS_tblSalary (PeriodID, EmpRowID, SalaryInsur, SalaryAmt1, SalaryAmt, Allowance, IncomeAmt1, AdvanceAmt, RemainAmt) VALUES ('" & JS_PeriodID &

@@ -1,5 +1,5 @@
 -- HS allowance entries (HS_clsAllowance, HSA/HSG): a batch per branch, period and allowance kind (HR_tblAllowance), with the amount
--- of each employee. The allowance calculation (HAZ3/HS92) totals the chosen kinds into the salary results; HA64/HS41 lists them.
+-- of each employee (MenuID: HSA the allowances, HSG those given as goods, HS_tblAllowanceGift). The allowance calculation (HAZ3/HS92) totals the chosen kinds into the salary results; HA64/HS41 lists them.
 
 CREATE TABLE HS_tblAllowance (
     MRowID      VARCHAR(20)  NOT NULL PRIMARY KEY,
