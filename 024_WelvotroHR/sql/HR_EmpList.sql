@@ -104,7 +104,7 @@ END //
 CREATE PROCEDURE HR_spEmpList_Find(IN UserID VARCHAR(20), IN MenuID VARCHAR(10), IN IsAllow BOOLEAN, IN `Where` TEXT)
 BEGIN
     CALL HR_spEmpList_OnDate(CURDATE());
-    SET @HR_sql = CONCAT('SELECT E.*, E.IsQuited AS IsLocked, E.BranchID3 AS BranchID, E.DepartID3 AS DepartID FROM HR_tmpEmp E ',
+    SET @HR_sql = CONCAT('SELECT E.* FROM (SELECT T.*, T.IsQuited AS IsLocked, T.BranchID3 AS BranchID, T.DepartID3 AS DepartID FROM HR_tmpEmp T) E ',
                          IFNULL(`Where`, ''), ' ORDER BY E.EmpID');
     PREPARE HR_stmt FROM @HR_sql;
     EXECUTE HR_stmt;

@@ -47,7 +47,7 @@ DELIMITER //
 
 CREATE PROCEDURE HT_spShiftList_Find(IN `Where` TEXT)
 BEGIN
-    SET @HT_sql = CONCAT('SELECT * FROM HT_tblShiftList ', IFNULL(`Where`, ''), ' ORDER BY ShiftID');
+    SET @HT_sql = CONCAT('SELECT *, ONHour <> 0 AS IsOverNight FROM HT_tblShiftList ', IFNULL(`Where`, ''), ' ORDER BY ShiftID');
     PREPARE HT_stmt FROM @HT_sql;
     EXECUTE HT_stmt;
     DEALLOCATE PREPARE HT_stmt;
@@ -80,6 +80,25 @@ END //
 CREATE PROCEDURE HT_spShiftList_Del(IN ShiftID VARCHAR(20), IN MenuID VARCHAR(10))
 BEGIN
     DELETE s FROM HT_tblShiftList s WHERE s.ShiftID = ShiftID;
+END //
+
+-- How many time lines, default shifts and shift plans use the shift (a shift in use is not deleted).
+CREATE PROCEDURE HT_spShiftList_Ref(IN ShiftID VARCHAR(20))
+BEGIN
+    SELECT (SELECT COUNT(*) FROM HT_tblTimeDetail d WHERE d.ShiftID = ShiftID) + (SELECT COUNT(*) FROM HT_tblShiftDefault f WHERE f.ShiftID = ShiftID)
+         + (SELECT COUNT(*) FROM HT_tblShiftVertDetail v WHERE v.ShiftID = ShiftID) AS RefCounted;
+END //
+
+-- Adds the shifts of the sheet that AP_ImportExcel saved as z<OutputName>_HT_tmpShiftList (the columns it shares with HT_tblShiftList); returns the list.
+CREATE PROCEDURE HT_spShiftList_Imp(IN CreatorID VARCHAR(20), IN OutputName VARCHAR(100))
+BEGIN
+    SET @HT_sql = CONCAT('INSERT IGNORE INTO HT_tblShiftList (ShiftID, ShiftName1, ShiftHour, ShiftWork, iShift, CreatorID) SELECT s.ShiftID, IFNULL(s.ShiftName1, ''''), ',
+                         'IFNULL(s.ShiftHour, 0), IFNULL(s.ShiftWork, 0), IFNULL(s.iShift, 1), ? FROM `z', REPLACE(OutputName, '`', ''), '_HT_tmpShiftList` s');
+    PREPARE HT_stmt FROM @HT_sql;
+    SET @HT_c = IFNULL(CreatorID, '');
+    EXECUTE HT_stmt USING @HT_c;
+    DEALLOCATE PREPARE HT_stmt;
+    CALL HT_spShiftList_Find('');
 END //
 
 DELIMITER ;

@@ -4,7 +4,7 @@ Imports Welvotro.CL
 Partial Public Class HT_frmShiftList
     Inherits Welvotro.Libs.JS_Form
 
-    Private Property [List]() As HT_clsShiftList
+    Private Property [List]() As New HT_clsShiftList
     Private Sub IniGrid()
         With New JS_GridLayout
             .GridID = MenuAllow.MenuID
