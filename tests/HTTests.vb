@@ -1,0 +1,218 @@
+Imports DevExpress.XtraGrid.Views.Grid
+
+' HT's timekeeping: time sheets entered by day rows (HTV) saved and reopened, a line that another sheet already holds refused,
+' the clock's scans fetched from an attendance server (a database on this server, as its server row names) and worked into days
+' (HT31, HT39), the monthly totals (HT98) and the monthly time sheet (HT62) from the sheets' lines, and the shift list (HTS) with
+' the default shifts (HT42). Employees, the department and the scans are put in as rows.
+<Collection("Program")>
+Public Class HTTests
+    Private Shared Sub Exec(sql As String)
+        With JS_SVR
+            .SqlCmdType = CommandType.Text
+            .SqlText = sql
+            .SqlParaClear()
+            .ExecNonTrans()
+        End With
+    End Sub
+
+    Private Shared Function Scalar(sql As String) As Object
+        With JS_SVR
+            .SqlCmdType = CommandType.Text
+            .SqlText = sql
+            .SqlParaClear()
+            Return .ReturnDataTable().Rows(0)(0)
+        End With
+    End Function
+
+    Private Shared ReadOnly Day1 As Date = JS_Date1(JS_CurrentDate)
+
+    ' Shift HTT8 (08:00-12:00, 13:00-17:00, 8 hours, a day's work), paid rest shift HTTP; employees HTT1 and HTT2 of department HTTD
+    ' on time pay; no sheets, scans or results.
+    Private Shared Sub Rows()
+        For Each t In {"HT_tblTimeDetail", "HT_tblTime", "HT_tblMachineTime1", "HT_tblMachineWork", "HT_tblMaster", "HT_tblShiftDefault"}
+            Exec("DELETE FROM " & t)
+        Next
+        Exec("DELETE FROM HT_tblShiftList WHERE ShiftID LIKE 'HTT%'")
+        Exec("INSERT INTO HT_tblShiftList (ShiftID, ShiftName1, ShiftWork, ShiftHour, Time1, Time2, Time3, Time4, iShift) VALUES " &
+             "('HTT8', 'Ca hành chính', 1, 8, '2000-01-01 08:00', '2000-01-01 12:00', '2000-01-01 13:00', '2000-01-01 17:00', 1)")
+        Exec("INSERT INTO HT_tblShiftList (ShiftID, ShiftName1, ShiftWork, ShiftHour, iShift, iSalary1) VALUES ('HTTP', 'Nghỉ phép', 1, 8, 2, 1)")
+        Exec("INSERT INTO CL_tblObjectList (ObjectID, ObjectName1, IsDepartment) VALUES ('HTTD', 'Tổ chấm công', 1) ON DUPLICATE KEY UPDATE IsDepartment = 1")
+        Exec("INSERT IGNORE INTO CL_tblObjectDepart (ObjectID, BranchID) VALUES ('HTTD', 'CN01')")
+        Exec("DELETE FROM HR_tblEmpJob WHERE EmpRowID LIKE 'HTT%'") : Exec("DELETE FROM HR_tblEmpSalary WHERE EmpRowID LIKE 'HTT%'")
+        Exec("DELETE FROM HR_tblEmpList WHERE EmpRowID LIKE 'HTT%'")
+        For Each e In {"1", "2"}
+            Exec("INSERT INTO HR_tblEmpList (EmpRowID, EmpID, EmpName, EnterDate) VALUES ('HTT" & e & "', 'HTT" & e & "', 'Nhân viên " & e & "', '2025-01-01')")
+            Exec("INSERT INTO HR_tblEmpJob (RowID, EmpRowID, BranchID, DepartID, Date1) VALUES ('HTT" & e & "', 'HTT" & e & "', 'CN01', 'HTTD', '2025-01-01')")
+            Exec("INSERT INTO HR_tblEmpSalary (RowID, EmpRowID, SalaryID, Date1) VALUES ('HTT" & e & "', 'HTT" & e & "', 'TG', '2025-01-01')")
+        Next
+    End Sub
+
+    Private Shared Sub OnDialog(Of T As Form)(work As Action(Of T), open As Action)
+        Dim failed As Exception = Nothing
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   Dim f = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible)
+                                   If f Is Nothing Then Return
+                                   timer.Stop()
+                                   Try
+                                       work(f)
+                                   Catch ex As Exception
+                                       failed = ex
+                                   End Try
+                                   If f.Visible AndAlso f.Modal AndAlso f.DialogResult = DialogResult.None Then f.DialogResult = DialogResult.Cancel
+                               End Sub
+        timer.Start()
+        open()
+        timer.Dispose()
+        If failed IsNot Nothing Then Throw failed
+    End Sub
+
+    ' A button the screen shows in a drop-down panel, clicked as the user does once the panel is open.
+    Private Shared Sub Click(screen As Control, button As String)
+        Dim b = Session.Find(Of Control)(screen, button)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(b, {EventArgs.Empty})
+        Application.DoEvents()
+    End Sub
+
+    ' Adds a sheet (HTV time, HTA days off: the whole shift) of the department for this month with a line a (employee, day, shift, time hours,
+    ' overtime hours) and presses save.
+    Private Shared Function AddSheet(code As String, memo As String, ParamArray lines As (Emp As String, Day As Date, Shift As String, Hours As Decimal, Over As Decimal)()) As Form
+        Dim screen = Session.Open(code)
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "slkDepartID", "HTTD")
+        Session.Enter(screen, "txtMemo1", memo)
+        Dim sheet = Session.Find(Of HT.HT_clsTimeVert)(screen, "List")
+        For Each l In lines
+            With sheet.EmpNew()
+                .Item("EmpRowID") = l.Emp : .Item("EmpID") = l.Emp : .Item("WorkDate") = l.Day : .Item("ShiftID") = l.Shift : .Item("ShiftHour") = 8D
+                .Item("iShift") = 1 : .Item("WorkHour1") = l.Hours : .Item("WorkHour2") = 0D : .Item("WorkHour") = l.Hours
+                .Item("WorkHourT1") = l.Over : .Item("WorkHourT2") = 0D : .Item("WorkHourT") = l.Over
+                .Item("WorkHourN1") = 0D : .Item("WorkHourN2") = 0D : .Item("WorkHourN") = 0D
+                If code = "HTA" Then .Item("HalfID") = "4NC" : .Item("iShift") = 2
+            End With
+        Next
+        Session.Press(screen, "btnSave")
+        Return screen
+    End Function
+
+    <Fact>
+    Public Sub TimeVert_SavesItsLinesAndTheyComeBackOnReopen()
+        Rows()
+        Dim screen = AddSheet("HTV", "Chấm công tổ", ("HTT1", Day1, "HTT8", 9D, 1D), ("HTT2", Day1, "HTT8", 8D, 0D), ("HTT1", Day1.AddDays(1), "HTT8", 8D, 0D))
+        Assert.Equal(1, CInt(CType(screen, JS_Form).iStatus))
+        screen = Session.Open("HTV")
+        Dim grid = Session.Find(Of GridView)(screen, "dgvList")
+        Dim row = Enumerable.Range(0, grid.RowCount).Single(Function(i) CStr(grid.GetRowCellValue(i, "Memo1")) = "Chấm công tổ")
+        Assert.Equal(2, CInt(grid.GetRowCellValue(row, "EmpCount")))
+        grid.FocusedRowHandle = row
+        Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabList").SelectedTabPage = Session.Find(Of DevExpress.XtraTab.XtraTabPage)(screen, "pageDoc")
+        Application.DoEvents()
+        Dim lines = Session.Find(Of HT.HT_clsTimeVert)(screen, "List").EmpData.Rows.Cast(Of DataRow)().ToArray()
+        Assert.Equal(3, lines.Length)
+        Dim first = lines.Single(Function(r) CStr(r("EmpID")) = "HTT1" AndAlso CDate(r("WorkDate")) = Day1)
+        Assert.Equal({9D, 1D, 8D, CDec("8")}, {CDec(first("WorkHour")), CDec(first("WorkHourT")), CDec(first("ShiftHour")), CDec(first("WorkHour1")) - CDec(first("WorkHourT1"))})
+        Assert.Equal("TG", CStr(first("SalaryID")))
+    End Sub
+
+    <Fact>
+    Public Sub TimeVert_RefusesALineThatAnotherSheetHoldsAndKeepsNothingOfIt()
+        Rows()
+        Assert.Equal(1, CInt(CType(AddSheet("HTV", "Lần một", ("HTT1", Day1, "HTT8", 8D, 0D)), JS_Form).iStatus))
+        Dim screen As Form
+        Using Session.Answer(DialogResult.OK)
+            screen = AddSheet("HTV", "Lần hai", ("HTT2", Day1, "HTT8", 8D, 0D), ("HTT1", Day1, "HTT8", 8D, 0D))
+        End Using
+        Assert.NotEqual(1, CType(screen, JS_Form).iStatus)
+        Assert.Equal("Lần một", CStr(Scalar("SELECT GROUP_CONCAT(Memo1) FROM HT_tblTime")))
+        Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM HT_tblTimeDetail")))
+    End Sub
+
+    ' The attendance software's database: <this database>_src with its scan table, named by a server row of HT31.
+    Private Shared Sub ScanServer(ParamArray scans As (Emp As String, Time As Date)())
+        Dim db = CStr(Scalar("SELECT DATABASE()"))
+        Exec("CREATE DATABASE IF NOT EXISTS `" & db & "_src`")
+        Exec("CREATE OR REPLACE TABLE `" & db & "_src`.CHECKINOUT (USERID VARCHAR(20), CHECKTIME DATETIME)")
+        For Each s In scans
+            Exec("INSERT INTO `" & db & "_src`.CHECKINOUT VALUES ('" & s.Emp & "', '" & s.Time.ToString("yyyy-MM-dd HH:mm") & "')")
+        Next
+        Dim config = Xml.Linq.XDocument.Load(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Welvotro.SVR.dll.config"))
+        Dim cnn = config.Descendants("add").First(Function(a) CStr(a.Attribute("name")) = "Default").Attribute("connectionString").Value
+        Exec("DELETE FROM HT_tblMachineTimeSvr")
+        Exec("INSERT INTO HT_tblMachineTimeSvr (SvrName, SvrSQL, SvrType, SqlQuery) VALUES ('Máy chấm công', '" & cnn.Replace("Database=" & db & ";", "Database=" & db & "_src;") &
+             "', 'SQL', 'SELECT USERID AS EmpID, CHECKTIME AS ScanTime FROM CHECKINOUT WHERE CHECKTIME BETWEEN @Date1 AND @Date2')")
+    End Sub
+
+    <Fact>
+    Public Sub Clock_FetchesTheScansOfTheStaffAndWorksThemIntoDays()
+        Rows()
+        Exec("INSERT INTO HT_tblShiftDefault (EmpRowID, ShiftID) VALUES ('HTT1', 'HTT8'), ('HTT2', 'HTT8')")
+        ' HTT1 in 08:10, out 18:00: 8:50 less the lunch break, 8 hours and 50 minutes over, 10 minutes late; HTT2 one scan; ZZZ none of the staff.
+        ScanServer(("HTT1", Day1.AddHours(8).AddMinutes(10)), ("HTT1", Day1.AddHours(12)), ("HTT1", Day1.AddHours(18)),
+                   ("HTT2", Day1.AddHours(7).AddMinutes(55)), ("ZZZ", Day1.AddHours(8)))
+        Dim screen = Session.Open("HT31")
+        OnDialog(Of HT.HT_frmMachineTime1Svr)(Sub(f) Session.Press(f, "btnPrint"), Sub() Click(screen, "btnSQL"))
+        Assert.Equal(4L, CLng(Scalar("SELECT COUNT(*) FROM HT_tblMachineTime1")))
+        Assert.Equal(4, Session.Find(Of GridView)(screen, "dgvList").RowCount)
+
+        OnDialog(Of HT.HT_frmMachineCalc)(Sub(f)
+                                               Session.Press(f, "btnPrint")
+                                               Dim bar = Session.Find(Of JS_PrintBar)(f, "JS_PrintBar1")
+                                               Dim until = Now.AddSeconds(30)
+                                               While Not bar.Msg.Contains("(") AndAlso Now < until
+                                                   Application.DoEvents()
+                                               End While
+                                               Assert.Contains("hoàn thành", bar.Msg)
+                                           End Sub, Sub() Welvotro.AP.AP_Menu.MenuMdi(New JS_MenuAllow With {.MenuID = "HT39"}))
+        Assert.Equal("8.00|0.83|10|0", CStr(Scalar("SELECT CONCAT(WorkHour, '|', WorkHourT, '|', LateMin, '|', EarlyMin) FROM HT_tblMachineWork WHERE EmpRowID = 'HTT1' AND WorkDate = '" & Day1.ToString("yyyy-MM-dd") & "'")))
+        Assert.Equal(0D, CDec(Scalar("SELECT WorkHour FROM HT_tblMachineWork WHERE EmpRowID = 'HTT2'")))
+    End Sub
+
+    <Fact>
+    Public Sub MonthlyTotalsAndTimeSheet_CountWorkedDaysAndPaidDaysOff()
+        Rows()
+        AddSheet("HTV", "Tháng", ("HTT1", Day1, "HTT8", 8D, 0D), ("HTT1", Day1.AddDays(1), "HTT8", 4D, 0D), ("HTT2", Day1, "HTT8", 10D, 2D))
+        Assert.Equal(1, CInt(CType(AddSheet("HTA", "Nghỉ", ("HTT2", Day1.AddDays(1), "HTTP", 8D, 0D)), JS_Form).iStatus))
+        OnDialog(Of HT.HT_frmMasterCalc)(Sub(f) Session.Press(f, "btnPrint"), Sub() Welvotro.AP.AP_Menu.MenuMdi(New JS_MenuAllow With {.MenuID = "HT98"}))
+        Assert.Equal("1.50|0.00", CStr(Scalar("SELECT CONCAT(WorkDay, '|', OffDay) FROM HT_tblMaster WHERE EmpRowID = 'HTT1'")))
+        Assert.Equal("1.00|1.00|2.00", CStr(Scalar("SELECT CONCAT(WorkDay, '|', OffDay, '|', WorkHourT) FROM HT_tblMaster WHERE EmpRowID = 'HTT2'")))
+
+        Dim report = Session.Open("HT62")
+        Session.Press(report, "btnGrid")
+        Dim grid = Session.Find(Of GridView)(report, "dgbGrid")
+        Dim found = Enumerable.Range(0, grid.RowCount).Where(Function(i) CStr(grid.GetRowCellValue(i, "EmpID")).StartsWith("HTT")).ToArray()
+        Assert.Equal(2, found.Length)
+        Dim second = found.Single(Function(i) CStr(grid.GetRowCellValue(i, "EmpID")) = "HTT2")
+        Assert.Equal({1D, 1D, 2D}, {CDec(grid.GetRowCellValue(second, "WorkDayO")), CDec(grid.GetRowCellValue(second, "OffDay2")), CDec(grid.GetRowCellValue(second, "WorkHourT"))})
+    End Sub
+
+    <Fact>
+    Public Sub ShiftList_SavesAShiftAndKeepsOneInUse()
+        Rows()
+        Dim screen = Session.Open("HTS")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "txtShiftID", "HTTN")
+        Session.Enter(screen, "txtShiftName1", "Ca đêm")
+        Session.Enter(screen, "nudShiftHour", 7D)
+        Session.Press(screen, "btnSave")
+        Assert.Equal(7D, CDec(Scalar("SELECT ShiftHour FROM HT_tblShiftList WHERE ShiftID = 'HTTN'")))
+
+        Dim defaults = Session.Open("HT42")
+        Dim list = Session.Find(Of HT.HT_clsShiftDefault)(defaults, "List")
+        Session.Press(defaults, "btnEdit")
+        list.ListData.Rows.Cast(Of DataRow).Single(Function(r) CStr(r("EmpRowID")) = "HTT1")("ShiftID") = "HTTN"
+        Session.Press(defaults, "btnSave")
+        Assert.Equal("HTTN", CStr(Scalar("SELECT ShiftID FROM HT_tblShiftDefault WHERE EmpRowID = 'HTT1'")))
+
+        ' A shift in use stays; one not in use goes.
+        For Each shift In {"HTTN", "HTTP"}
+            screen = Session.Open("HTS")
+            Dim grid = Session.Find(Of GridView)(screen, "dgvList")
+            grid.FocusedRowHandle = Enumerable.Range(0, grid.RowCount).Single(Function(i) CStr(grid.GetRowCellValue(i, "ShiftID")) = shift)
+            Application.DoEvents()
+            Using Session.Answer(DialogResult.Yes)
+                Session.Press(screen, "btnDel")
+            End Using
+        Next
+        Assert.Equal("HTT8,HTTN", CStr(Scalar("SELECT GROUP_CONCAT(ShiftID ORDER BY ShiftID) FROM HT_tblShiftList WHERE ShiftID LIKE 'HTT%'")))
+    End Sub
+End Class
