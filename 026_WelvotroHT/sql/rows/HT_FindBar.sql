@@ -58,7 +58,8 @@ INSERT INTO AP_tblFindBar (FindID, DataFind, DataField, DataType, DataCaption1, 
 ('HT25', 'H.MRowID', 'MRowID', 4, N'Mã phiếu', 'Key', '=', 4),
 ('HTP', 'H.PeriodID1', 'PeriodID1', 4, N'Từ kỳ', 'Period', 'Like', 1),
 ('HTP', 'H.Memo1', 'Memo1', 4, N'Diễn giải', 'Memo', 'Like', 2),
-('HTP', 'H.MRowID', 'MRowID', 4, N'Mã phiếu', 'Key', '=', 3);
+('HTP', 'H.MRowID', 'MRowID', 4, N'Mã phiếu', 'Key', '=', 3),
+('HTW', 'H.Date2', 'Date2', 3, N'Đến ngày', 'To date', '>=', 6);
 INSERT IGNORE INTO AP_tblSystemList (FilterID, CodeID, CodeName1, CodeName2, iRow) VALUES
 ('HTA1', '1DC', N'Nghỉ nửa ca đầu', N'Nghỉ nửa ca đầu', 1),
 ('HTA1', '2CC', N'Nghỉ nửa ca cuối', N'Nghỉ nửa ca cuối', 2),
