@@ -9,6 +9,7 @@ CREATE TABLE MM_tblNorm (
     FSizeID     VARCHAR(50)   NOT NULL DEFAULT '',
     VerID       VARCHAR(50)   NOT NULL DEFAULT '',
     VerDate1    DATE          NULL,
+    VerDate2    DATE          NULL,
     ScrapPer1   DECIMAL(18,4) NOT NULL DEFAULT 0,
     Memo1       VARCHAR(250)  NOT NULL DEFAULT '',
     Memo2       VARCHAR(250)  NOT NULL DEFAULT '',

@@ -160,7 +160,7 @@ Partial Public Class MM_frmNorm
     Private Function IsCheckOneSelf() As Boolean
         ' Under Option Compare Text this = ignores case, so IDs that differ only in case count as
         ' the same item.
-        Dim vList = (From Ro In DetailM.DataList Select ItemID = Ro("ItemID").ToString, MItemID = Ro("MItemID").ToString Where ItemID = MItemID)
+        Dim vList = (From Ro In DetailM.DataList Select ItemID = Ro("ItemID").ToString, MItemID = Ro("MItemID").ToString Where ItemID = MItemID AndAlso MItemID <> "")
 
         ' True means a row uses its own product as a material, and the message goes to the action
         ' bar.

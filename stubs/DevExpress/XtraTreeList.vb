@@ -124,6 +124,9 @@ Namespace DevExpress.XtraTreeList
 
         Friend Function GetValue(row As Object, fieldName As String) As Object
             If row Is Nothing OrElse m_props Is Nothing Then Return Nothing
+            ' A row of a table that a BindingSource took after the tree read its properties is read through its own columns.
+            Dim drv = TryCast(row, DataRowView)
+            If drv IsNot Nothing Then Return If(drv.Row.Table.Columns.Contains(fieldName), drv(fieldName), Nothing)
             Dim pd As PropertyDescriptor = m_props.Find(fieldName, True)
             Return If(pd Is Nothing, Nothing, pd.GetValue(row))
         End Function
