@@ -16,6 +16,45 @@ SELECT CONCAT('M', SUBSTRING(c.GridID, 2)), c.ColName, c.ColField, c.GridCaption
        c.ColFormat, c.ColIndex, c.ColBand, c.ColTips, c.NumMin, c.NumMax, c.IsSum, c.IsGroup, c.IsMerge, c.IsFixed, c.IsFixedWidth, c.IsAllowEdit,
        c.IsExcelUpdate, c.IsVisible, c.IsForce
   FROM AP_tblGridColu c WHERE c.GridID IN ('OE', 'OED', 'OI', 'OID', 'OM', 'OMM', 'OF', 'OFF', 'OFS', 'OFM', 'OFV', 'OR', 'ORI');
+-- MM's own receipt (MM_frmProduct) and request (MM_frmRequire) screens fill these line columns' editors as combos.
+INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex, ColBand, IsSum, IsAllowEdit, IsVisible)
+SELECT p.GridID, p.ColName, p.ColName, p.ColName, 90, 4, 6, '', 90, 0, 0, 1, 1
+  FROM (
+    SELECT 'MFF' AS GridID, 'StoreID' AS ColName UNION ALL
+    SELECT 'MFF' AS GridID, 'AbcID' AS ColName UNION ALL
+    SELECT 'MFF' AS GridID, 'IvmAcctID' AS ColName UNION ALL
+    SELECT 'MFF' AS GridID, 'OffAcctID' AS ColName UNION ALL
+    SELECT 'MFF' AS GridID, 'ProjID' AS ColName UNION ALL
+    SELECT 'MFF' AS GridID, 'JobID' AS ColName UNION ALL
+    SELECT 'MFF' AS GridID, 'CostID' AS ColName UNION ALL
+    SELECT 'MFF' AS GridID, 'LocalID' AS ColName UNION ALL
+    SELECT 'MFS' AS GridID, 'StoreID' AS ColName UNION ALL
+    SELECT 'MFS' AS GridID, 'AbcID' AS ColName UNION ALL
+    SELECT 'MFS' AS GridID, 'IvmAcctID' AS ColName UNION ALL
+    SELECT 'MFS' AS GridID, 'OffAcctID' AS ColName UNION ALL
+    SELECT 'MFS' AS GridID, 'ProjID' AS ColName UNION ALL
+    SELECT 'MFS' AS GridID, 'JobID' AS ColName UNION ALL
+    SELECT 'MFS' AS GridID, 'CostID' AS ColName UNION ALL
+    SELECT 'MFS' AS GridID, 'LocalID' AS ColName UNION ALL
+    SELECT 'MFM' AS GridID, 'StoreID' AS ColName UNION ALL
+    SELECT 'MFM' AS GridID, 'AbcID' AS ColName UNION ALL
+    SELECT 'MFM' AS GridID, 'IvmAcctID' AS ColName UNION ALL
+    SELECT 'MFM' AS GridID, 'OffAcctID' AS ColName UNION ALL
+    SELECT 'MFM' AS GridID, 'ProjID' AS ColName UNION ALL
+    SELECT 'MFM' AS GridID, 'JobID' AS ColName UNION ALL
+    SELECT 'MFM' AS GridID, 'CostID' AS ColName UNION ALL
+    SELECT 'MFM' AS GridID, 'LocalID' AS ColName UNION ALL
+    SELECT 'MRI' AS GridID, 'StoreID' AS ColName UNION ALL
+    SELECT 'MRI' AS GridID, 'FItemID' AS ColName UNION ALL
+    SELECT 'MRI' AS GridID, 'FColorID' AS ColName UNION ALL
+    SELECT 'MRI' AS GridID, 'FSizeID' AS ColName UNION ALL
+    SELECT 'MRI' AS GridID, 'AbcID' AS ColName UNION ALL
+    SELECT 'MRI' AS GridID, 'VerID' AS ColName UNION ALL
+    SELECT 'MRI' AS GridID, 'MachineID' AS ColName) p
+ WHERE NOT EXISTS (SELECT 1 FROM AP_tblGridColu c WHERE c.GridID = p.GridID AND c.ColName = p.ColName);
+UPDATE AP_tblGridColu c SET c.ColEditor = 6
+ WHERE (c.GridID IN ('MFF', 'MFS', 'MFM') AND c.ColName IN ('StoreID', 'AbcID', 'IvmAcctID', 'OffAcctID', 'ProjID', 'JobID', 'CostID', 'LocalID'))
+    OR (c.GridID = 'MRI' AND c.ColName IN ('StoreID', 'FItemID', 'FColorID', 'FSizeID', 'AbcID', 'VerID', 'MachineID'));
 INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly, IsCount, IsFilterRow, IsGroupPanel, IsShowFooter) VALUES
 ('MM43', N'MM43', 1, 1, 1, 0, 1),
 ('MM44', N'MM44', 1, 1, 1, 0, 1),
