@@ -65,4 +65,41 @@ Public Class MMTests
         Dim list2 = Session.Find(Of DevExpress.XtraGrid.Views.BandedGrid.BandedGridView)(reopened, "dgbList")
         Assert.Contains(Enumerable.Range(0, list2.RowCount), Function(i) CStr(list2.GetRowCellValue(i, "FItemID")) = Product AndAlso CStr(list2.GetRowCellValue(i, "VerID")) = "SX")
     End Sub
+
+    <Fact>
+    Public Sub Margin_SavesAGroupsMarginOverTheNormAndItComesBackOnReopen()
+        Exec("INSERT IGNORE INTO CL_tblItemGrp (ItemGrpID, ItemGrpName1) VALUES ('T38G', 'Nhóm thử')")
+        Exec("DELETE FROM MM_tblMargin WHERE ItemGrpID = 'T38G'")
+        Dim screen = Session.Open("MNR")
+        Session.Press(screen, "btnEdit")
+        Dim grid = Session.Find(Of GridView)(screen, "dgbList")
+        Dim row = Enumerable.Range(0, grid.RowCount).Single(Function(i) CStr(grid.GetRowCellValue(i, "ItemGrpID")) = "T38G")
+        grid.SetRowCellValue(row, "OverMF", 5D)
+        Session.Press(screen, "btnSave")
+        Assert.Equal({"5.0000"}, Rows("SELECT OverMF FROM MM_tblMargin WHERE ItemGrpID = 'T38G'"))
+
+        Dim grid2 = Session.Find(Of GridView)(Session.Open("MNR"), "dgbList")
+        Assert.Equal(5D, CDec(grid2.GetRowCellValue(Enumerable.Range(0, grid2.RowCount).Single(Function(i) CStr(grid2.GetRowCellValue(i, "ItemGrpID")) = "T38G"), "OverMF")))
+    End Sub
+
+    ' A move takes a material out of an order only up to what the order holds: issued to it less what other moves took out.
+    <Fact>
+    Public Sub Move_RefusesToTakeMoreOfAMaterialOutOfAnOrderThanItHolds()
+        Items()
+        Exec("DELETE FROM IM_tblEntryItem WHERE RowID = 'T38I1'")
+        Exec("DELETE FROM MM_tmpMoveM WHERE SessionID LIKE 'T38S%'")
+        Exec("DELETE FROM MM_tblOrder WHERE MRowID IN ('T38O1', 'T38O2')")
+        Exec("INSERT INTO MM_tblOrder (MRowID, OrderID, OrderDate, TransID) VALUES ('T38O1', 'T38O-1', CURDATE(), 'MO'), ('T38O2', 'T38O-2', CURDATE(), 'MO')")
+        Exec("INSERT INTO IM_tblEntryItem (RowID, MRowID, MOMRowID, ItemID, QtyUM1, IsInput) VALUES ('T38I1', 'T38E1', 'T38O1', '" & Material & "', 10, 0)")
+        Dim move As New MM.MM_clsMove With {.Trans = New JS_clsTrans With {.TransID = "MM"}}
+        move.ListLoad(" WHERE 1 = 0")
+        move.ListAdd()
+        For Each c In {New With {.S = "T38S1", .Qty = 4D, .Over = False}, New With {.S = "T38S2", .Qty = 12D, .Over = True}}
+            Exec("INSERT INTO MM_tmpMoveM (SessionID, RowID, MOMRowID1, MOMRowID2, MItemID, QtyUM1) VALUES ('" & c.S & "', 'R1', 'T38O1', 'T38O2', '" & Material & "', " & c.Qty & ")")
+            move.SessionID = c.S
+            Using Session.Answer(DialogResult.Cancel)
+                Assert.Equal(c.Over, move.IsOver1())
+            End Using
+        Next
+    End Sub
 End Class
