@@ -128,7 +128,7 @@ BEGIN
       FROM (SELECT IFNULL(o.OrderID, '') AS MOID, t.MItemID, t.MColorID, t.MSizeID, SUM(t.QtyUM1) AS QtyUM1,
                    (SELECT IFNULL(SUM(b.QtyUM1), 0) FROM MM_vwMoveBal b
                      WHERE b.MOMRowID = t.MOMRowID1 AND b.ItemID = t.MItemID AND b.ColorID = t.MColorID AND b.SizeID = t.MSizeID
-                       AND b.MoveMRowID <> IFNULL(MRowID, '')) AS QtyBal
+                       AND (b.MoveMRowID = '' OR b.MoveMRowID <> IFNULL(MRowID, ''))) AS QtyBal
               FROM MM_tmpMoveM t LEFT JOIN MM_tblOrder o ON o.MRowID = t.MOMRowID1
              WHERE t.SessionID = SessionID AND t.MOMRowID1 <> ''
              GROUP BY o.OrderID, t.MOMRowID1, t.MItemID, t.MColorID, t.MSizeID) q
@@ -147,7 +147,7 @@ BEGIN
                      WHERE m.MRowID = t.MOMRowID2 AND m.MItemID = t.MItemID AND m.MColorID = t.MColorID AND m.MSizeID = t.MSizeID) AS QtyNorm,
                    (SELECT IFNULL(SUM(b.QtyUM1), 0) FROM MM_vwMoveBal b
                      WHERE b.MOMRowID = t.MOMRowID2 AND b.ItemID = t.MItemID AND b.ColorID = t.MColorID AND b.SizeID = t.MSizeID
-                       AND b.MoveMRowID <> IFNULL(MRowID, '')) AS QtyHeld
+                       AND (b.MoveMRowID = '' OR b.MoveMRowID <> IFNULL(MRowID, ''))) AS QtyHeld
               FROM MM_tmpMoveM t JOIN MM_tblOrder o ON o.MRowID = t.MOMRowID2
              WHERE t.SessionID = SessionID
              GROUP BY o.OrderID, t.MOMRowID2, t.MItemID, t.MColorID, t.MSizeID) q

@@ -87,7 +87,7 @@ Public Class MM_frmOrderGMP
             .Columns.Add(dgvItem.Columns("RItemID"))
         End With
 
-        dgvItem.BandFixed.Columns("CheckMarkSelection").ColVIndex = 0
+        dgvItem.BandFixed.Columns("ColumnSelection").ColVIndex = 0
         dgvItem.BandFixed.Caption = "Mặt hàng"
         dgvItem.BandScroll.Caption = "Mặt hàng"
         dgvItem.Bands.Add(aBa1)

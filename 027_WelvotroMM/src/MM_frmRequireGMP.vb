@@ -95,7 +95,7 @@ Public Class MM_frmRequireGMP
         End With
 
         ' Puts the tick column first in the fixed band.
-        dgvItem.BandFixed.Columns("CheckMarkSelection").ColVIndex = 0
+        dgvItem.BandFixed.Columns("ColumnSelection").ColVIndex = 0
         dgvItem.BandFixed.Caption = "Mặt hàng"
         dgvItem.BandScroll.Caption = "Mặt hàng"
 

@@ -56,7 +56,7 @@ Public Class MM_ucMachineScheB2
             With .dgvStep2
                 .IsCustomSelection = True
 
-                .BandFixed.Columns.Item("CheckMarkSelection").ColVIndex = 0
+                .BandFixed.Columns.Item("ColumnSelection").ColVIndex = 0
                 .BandFixed.Caption = "Máy sản xuất"
                 .BandScroll.Caption = "Năng lực máy"
 

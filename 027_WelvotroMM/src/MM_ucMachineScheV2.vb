@@ -64,7 +64,7 @@ Public Class MM_ucMachineScheV2
         '-----------------------
         With dgvPlan1
             .IsCustomSelection = True
-            .BandFixed.Columns("CheckMarkSelection").ColVIndex = 0
+            .BandFixed.Columns("ColumnSelection").ColVIndex = 0
             .BandFixed.Caption = "Máy sản xuất"
             .BandScroll.Caption = "Năng lực"
 
