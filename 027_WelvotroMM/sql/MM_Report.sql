@@ -76,3 +76,52 @@ BEGIN
 END //
 
 DELIMITER ;
+
+DELIMITER //
+
+-- Bảng kê nguyên liệu sử dụng (MM45 detail, MM46 summary): the materials that the receipts of products (MF; OF, OT outsourcing) used
+-- against their orders, dated Date1..Date2, on MM_rptMaterialX's filters. Fills z<OutputName>_MM_tmpMaterialU.
+CREATE PROCEDURE MM_rptMaterialU(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN SOID VARCHAR(50), IN MPID VARCHAR(50),
+    IN MOID VARCHAR(50), IN ObjectID VARCHAR(50), IN StageID VARCHAR(50), IN RItemID VARCHAR(50), IN FItemID VARCHAR(50), IN MItemID VARCHAR(50),
+    IN iTrans TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN CreatorID VARCHAR(20), IN OutputName VARCHAR(100))
+BEGIN
+    DROP TEMPORARY TABLE IF EXISTS MM_tmpPick;
+    CREATE TEMPORARY TABLE MM_tmpPick AS
+    SELECT p.ListID, p.PrintID FROM CZ_tblPrintListed p WHERE p.SessionID = IFNULL(SessionID, '') AND p.PrintID <> '';
+    DROP TEMPORARY TABLE IF EXISTS MM_tmpOut;
+    CREATE TEMPORARY TABLE MM_tmpOut AS
+    SELECT e.TransID, e.MRowID, e.DocumentID, e.DocumentDate, DATE_FORMAT(e.DocumentDate, '%Y/%m') AS PeriodID, e.BranchID, o.ObjectID,
+           IFNULL(b.ObjectName1, '') AS ObjectName1, o.StageID, IFNULL(s.StageName1, '') AS StageName1, o.TransID AS TransMO, o.OrderID AS MOID,
+           SUBSTRING_INDEX(m.ViewF3ID, '|', 1) AS FItemID, SUBSTRING_INDEX(SUBSTRING_INDEX(m.ViewF3ID, '|', 2), '|', -1) AS FColorID,
+           IF(m.ViewF3ID LIKE '%|%|%', SUBSTRING_INDEX(m.ViewF3ID, '|', -1), '') AS FSizeID, IFNULL(p.MasterID, '') AS MPID, '' AS SOID,
+           '' AS RItemID, '' AS RColorID, '' AS RSizeID, m.MItemID AS ItemID, IFNULL(c.ItemName1, '') AS ItemName1,
+           IFNULL(c.ItemGrpID, '') AS ItemGrpID, m.MColorID AS ColorID, m.MSizeID AS SizeID, IFNULL(c.UMID1, '') AS UM1Name,
+           IF(e.TransID = 'OT', -1, 1) * m.QtyUM1 AS QtyUM1, IFNULL(c.UMID2, '') AS UM2Name, IF(e.TransID = 'OT', -1, 1) * m.QtyUM2 AS QtyUM2,
+           IF(e.TransID = 'OT', -1, 1) * m.CostAmt AS CostAmt
+      FROM MM_tblProductM m JOIN GA_tblEntry e ON e.MRowID = m.MRowID JOIN MM_tblOrder o ON o.MRowID = m.MOMRowID
+      LEFT JOIN MM_tblMaster p ON p.MRowID = m.MPMRowID LEFT JOIN CL_tblObjectList b ON b.ObjectID = o.ObjectID
+      LEFT JOIN CL_tblPMStage s ON s.StageID = o.StageID LEFT JOIN CL_tblItemList c ON c.ItemID = m.MItemID
+     WHERE e.DocumentDate BETWEEN Date1 AND Date2
+       AND (IFNULL(iTrans, 1) NOT IN (2, 3) OR o.TransID = IF(iTrans = 2, 'MO', 'OO'))
+       AND (NOT IFNULL(IsBranch, 0) OR NOT EXISTS (SELECT 1 FROM MM_tmpPick k WHERE k.ListID = 'ADB')
+            OR e.BranchID IN (SELECT k.PrintID FROM MM_tmpPick k WHERE k.ListID = 'ADB'))
+       AND (IFNULL(MOID, '') IN ('', '%') OR o.OrderID = MOID
+            OR (MOID = '<Listed>' AND (o.OrderID IN (SELECT k.PrintID FROM MM_tmpPick k WHERE k.ListID = 'MO')
+                                       OR o.MRowID IN (SELECT k.PrintID FROM MM_tmpPick k WHERE k.ListID = 'MO'))))
+       AND (IFNULL(ObjectID, '') IN ('', '%') OR o.ObjectID = ObjectID
+            OR (ObjectID = '<Listed>' AND o.ObjectID IN (SELECT k.PrintID FROM MM_tmpPick k WHERE k.ListID = 'CLO')))
+       AND (IFNULL(StageID, '') IN ('', '%') OR o.StageID = StageID)
+       AND (IFNULL(MItemID, '') IN ('', '%') OR m.MItemID = MItemID
+            OR (MItemID = '<Listed>' AND m.MItemID IN (SELECT k.PrintID FROM MM_tmpPick k WHERE k.ListID = 'CLI')))
+     ORDER BY e.DocumentDate, e.DocumentID, m.iRow;
+    SET @MM_tbl = CONCAT('`z', REPLACE(CONCAT(IFNULL(OutputName, ''), '_MM_tmpMaterialU'), '`', '``'), '`');
+    SET @MM_sql = CONCAT('DROP TABLE IF EXISTS ', @MM_tbl);
+    PREPARE MM_stmt FROM @MM_sql; EXECUTE MM_stmt; DEALLOCATE PREPARE MM_stmt;
+    SET @MM_sql = CONCAT('CREATE TABLE ', @MM_tbl, ' AS SELECT t.* FROM MM_tmpOut t');
+    PREPARE MM_stmt FROM @MM_sql; EXECUTE MM_stmt; DEALLOCATE PREPARE MM_stmt;
+    IF IsReturn THEN SELECT t.* FROM MM_tmpOut t; END IF;
+    DROP TEMPORARY TABLE IF EXISTS MM_tmpOut;
+    DROP TEMPORARY TABLE IF EXISTS MM_tmpPick;
+END //
+
+DELIMITER ;
