@@ -9,6 +9,7 @@ CREATE TABLE MM_tblNorm (
     FSizeID     VARCHAR(50)   NOT NULL DEFAULT '',
     VerID       VARCHAR(50)   NOT NULL DEFAULT '',
     VerDate1    DATE          NULL,
+    VerDate2    DATE          NULL,
     ScrapPer1   DECIMAL(18,4) NOT NULL DEFAULT 0,
     Memo1       VARCHAR(250)  NOT NULL DEFAULT '',
     Memo2       VARCHAR(250)  NOT NULL DEFAULT '',
@@ -32,6 +33,13 @@ CREATE TABLE MM_tblNormM (
     QtyUM3   DECIMAL(18,6) NOT NULL DEFAULT 0,
     IsWrap   BOOLEAN       NOT NULL DEFAULT 0,
     iRow     INT           NOT NULL DEFAULT 0,
+    CostUM1   DECIMAL(18,4) NOT NULL DEFAULT 0,
+    CostUM2   DECIMAL(18,4) NOT NULL DEFAULT 0,
+    CostUM3   DECIMAL(18,4) NOT NULL DEFAULT 0,
+    CostAmt   DECIMAL(18,4) NOT NULL DEFAULT 0,
+    IsFixCost BOOLEAN       NOT NULL DEFAULT 0,
+    Remark1   VARCHAR(250)  NOT NULL DEFAULT '',
+    Remark2   VARCHAR(250)  NOT NULL DEFAULT '',
     KEY (MRowID)
 );
 
