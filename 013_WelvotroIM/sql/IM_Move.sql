@@ -14,8 +14,8 @@ CREATE TABLE IM_tblMove (
     JobID     VARCHAR(50) NOT NULL DEFAULT '',
     CostID    VARCHAR(50) NOT NULL DEFAULT '',
     DebtID    VARCHAR(50) NOT NULL DEFAULT '',
-    iOffset   TINYINT     NOT NULL DEFAULT 0,
-    iSource   TINYINT     NOT NULL DEFAULT 0
+    iOffset   TINYINT UNSIGNED NOT NULL DEFAULT 0,
+    iSource   TINYINT UNSIGNED NOT NULL DEFAULT 0
 );
 
 CREATE TABLE IM_tblMoveItem (
@@ -79,14 +79,14 @@ BEGIN
         'IFNULL(o.ObjectName1, '''') AS ObjectName1, IFNULL(m.ObjectID2, '''') AS ObjectID2, e.BranchID, IFNULL(m.BranchID2, '''') AS BranchID2, ',
         'e.TransID, e.iData, e.iApp, e.iClosed, e.SysID, IFNULL(m.IEModeID, '''') AS IEModeID, IFNULL(m.StageID, '''') AS StageID, ',
         'IFNULL(m.OffAcctID, '''') AS OffAcctID, IFNULL(m.ProjID, '''') AS ProjID, IFNULL(m.JobID, '''') AS JobID, IFNULL(m.CostID, '''') AS CostID, ',
-        'IFNULL(m.DebtID, '''') AS DebtID, '''' AS DebtAcctID, IFNULL(m.iOffset, 0) AS iOffset, IFNULL(m.iSource, 0) AS iSource, ',
+        'IFNULL(m.DebtID, '''') AS DebtID, '''' AS DebtAcctID, m.iOffset, m.iSource, ',
         'IFNULL(v.DevReceiver, '''') AS DevReceiver, IFNULL(v.DevAddr, '''') AS DevAddr, IFNULL(v.DevShipper, '''') AS DevShipper, ',
         'IFNULL(v.DevDriver, '''') AS DevDriver, IFNULL(v.DevTel, '''') AS DevTel, IFNULL(v.DevTruck, '''') AS DevTruck, ',
         'IFNULL(v.DevTruckID, '''') AS DevTruckID, IFNULL(v.DevWeigh, '''') AS DevWeigh, IFNULL(v.InvNo, '''') AS InvNo, IFNULL(v.InvSeri, '''') AS InvSeri, ',
         ''''' AS RefID, DATE_FORMAT(e.DocumentDate, ''%Y/%m'') AS PeriodID, 0 AS Inherited, e.CreatorID, e.CreatedDate, ',
         'IFNULL((SELECT LEAST(100, ROUND(100 * SUM(n.QtyUM1) / NULLIF((SELECT SUM(x.QtyUM1) FROM IM_tblMoveItem x WHERE x.MRowID = e.MRowID), 0))) ',
         'FROM IM_tblMoveItem n WHERE n.IXMRowID = e.MRowID AND n.MRowID <> e.MRowID), 0) AS ProgrIX ',
-        'FROM GA_tblEntry e LEFT JOIN IM_tblMove m ON m.MRowID = e.MRowID LEFT JOIN CL_tblObjectList o ON o.ObjectID = e.ObjectID ',
+        'FROM GA_tblEntry e JOIN IM_tblMove m ON m.MRowID = e.MRowID LEFT JOIN CL_tblObjectList o ON o.ObjectID = e.ObjectID ',
         'LEFT JOIN GA_tblEntryDev v ON v.MRowID = e.MRowID AND v.SessionID = '''' WHERE e.TransID = ?) G ',
         IFNULL(`Where`, ''), ' ORDER BY G.DocumentDate, G.DocumentID');
     PREPARE IM_stmt FROM @IM_sql;
@@ -221,7 +221,7 @@ BEGIN
         'IFNULL(c.ItemName1, '''') AS ItemName1, IFNULL(c.UMID1, '''') AS UMID1, IFNULL(c.UMID2, '''') AS UMID2, IFNULL(c.UMID3, '''') AS UMID3, ',
         'IFNULL(c.Factor1, 1) AS Factor1, IFNULL(c.Factor3, 1) AS Factor3, IFNULL(c.iDecUM1, 2) AS iDecUM1, IFNULL(c.iDecUM2, 2) AS iDecUM2, ',
         'IFNULL(c.iDecUM3, 2) AS iDecUM3, IFNULL(c.IsLotSeri, 0) AS IsLotSeri, 0 AS iLocked, '''' AS CellHint', IFNULL(Extra, ''), ' ',
-        `From`, ' LEFT JOIN CL_tblItemList c ON c.ItemID = q.ItemID LEFT JOIN CL_tblItemLot l ON l.LotID = q.LotID ORDER BY q.iRow');
+        ' FROM (SELECT q.* ', `From`, ') q', ' LEFT JOIN CL_tblItemList c ON c.ItemID = q.ItemID LEFT JOIN CL_tblItemLot l ON l.LotID = q.LotID ORDER BY q.iRow');
     PREPARE IM_stmt FROM @IM_sql;
     EXECUTE IM_stmt USING @IM_arg;
     DEALLOCATE PREPARE IM_stmt;

@@ -7,7 +7,7 @@ CREATE TABLE IM_tblAlter (
     MRowID    VARCHAR(20) NOT NULL PRIMARY KEY,
     IEModeID1 VARCHAR(50) NOT NULL DEFAULT '',
     IEModeID2 VARCHAR(50) NOT NULL DEFAULT '',
-    iOffset   TINYINT     NOT NULL DEFAULT 0
+    iOffset   TINYINT UNSIGNED NOT NULL DEFAULT 0
 );
 CREATE TABLE IM_tblAlterItem (
     RowID     VARCHAR(20)   NOT NULL PRIMARY KEY,
@@ -199,7 +199,7 @@ BEGIN
     SET @IM_TransID = IFNULL(TransID, 'IA');
     SET @IM_sql = CONCAT('SELECT G.* FROM (SELECT e.MRowID, e.DocumentID, e.DocumentDate, e.EntryTime, e.Memo1, e.Memo2, e.ObjectID, ',
         'IFNULL(o.ObjectName1, '''') AS ObjectName1, e.BranchID, e.TransID, e.iData, e.iApp, e.iClosed, e.SysID, ',
-        'IFNULL(a.IEModeID1, '''') AS IEModeID1, IFNULL(a.IEModeID2, '''') AS IEModeID2, IFNULL(a.iOffset, 0) AS iOffset, ',
+        'IFNULL(a.IEModeID1, '''') AS IEModeID1, IFNULL(a.IEModeID2, '''') AS IEModeID2, a.iOffset, ',
         'IFNULL(v.DevReceiver, '''') AS DevReceiver, IFNULL(v.DevAddr, '''') AS DevAddr, IFNULL(v.DevShipper, '''') AS DevShipper, ',
         'IFNULL(v.DevDriver, '''') AS DevDriver, IFNULL(v.DevTel, '''') AS DevTel, IFNULL(v.DevTruckID, '''') AS DevTruckID, ',
         'IFNULL(v.DevWeigh, '''') AS DevWeigh, DATE_FORMAT(e.DocumentDate, ''%Y/%m'') AS PeriodID, 0 AS Inherited, e.CreatorID, e.CreatedDate ',
@@ -299,7 +299,7 @@ BEGIN
         'IFNULL(l.LotNo, '''') AS LotNo, IF(q.QtyUM1 = 0, 0, q.CostAmt / q.QtyUM1) AS CostUM1, IF(q.QtyUM2 = 0, 0, q.CostAmt / q.QtyUM2) AS CostUM2, ',
         'IFNULL(c.ItemName1, '''') AS ItemName1, IFNULL(c.UMID1, '''') AS UMID1, IFNULL(c.UMID2, '''') AS UMID2, IFNULL(c.UMID3, '''') AS UMID3, ',
         'IFNULL(c.Factor1, 1) AS Factor1, IFNULL(c.Factor3, 1) AS Factor3, IFNULL(c.iDecUM1, 2) AS iDecUM1, IFNULL(c.iDecUM2, 2) AS iDecUM2, ',
-        'IFNULL(c.iDecUM3, 2) AS iDecUM3, IFNULL(c.IsLotSeri, 0) AS IsLotSeri, 0 AS iLocked, '''' AS CellHint ', `From`,
+        'IFNULL(c.iDecUM3, 2) AS iDecUM3, IFNULL(c.IsLotSeri, 0) AS IsLotSeri, 0 AS iLocked, '''' AS CellHint ', ' FROM (SELECT q.* ', `From`, ') q',
         ' LEFT JOIN CL_tblItemList c ON c.ItemID = q.ItemID LEFT JOIN CL_tblItemLot l ON l.LotID = q.LotID ORDER BY q.IsImp, q.iRow');
     PREPARE IM_stmt FROM @IM_sql;
     EXECUTE IM_stmt USING @IM_arg;
@@ -451,7 +451,7 @@ BEGIN
         'IFNULL(c.Factor1, 1) AS Factor1, IFNULL(c.Factor3, 1) AS Factor3, IFNULL(c.iDecUM1, 2) AS iDecUM1, IFNULL(c.iDecUM2, 2) AS iDecUM2, ',
         'IFNULL(c.iDecUM3, 2) AS iDecUM3, IFNULL(c.IsLotSeri, 0) AS IsLotSeri, IFNULL(c.IsColor, 0) AS IsColor, IFNULL(c.IsSize, 0) AS IsSize, ',
         'IFNULL(c.IsAbc, 0) AS IsAbc, IM_fnQtyBal(q.ItemID, q.ColorID, q.SizeID, q.StoreID, '''', 1) AS QtyBal1, ',
-        'q.QtyUM1 - IM_fnQtyBal(q.ItemID, q.ColorID, q.SizeID, q.StoreID, '''', 1) AS QtyDif1, '''' AS CellHint ', `From`,
+        'q.QtyUM1 - IM_fnQtyBal(q.ItemID, q.ColorID, q.SizeID, q.StoreID, '''', 1) AS QtyDif1, '''' AS CellHint ', ' FROM (SELECT q.* ', `From`, ') q',
         ' LEFT JOIN CL_tblItemList c ON c.ItemID = q.ItemID LEFT JOIN CL_tblItemLot l ON l.LotID = q.LotID ORDER BY q.iRow');
     PREPARE IM_stmt FROM @IM_sql;
     EXECUTE IM_stmt USING @IM_arg;
@@ -578,7 +578,7 @@ BEGIN
         'q.CostUM1, q.CostUM2, q.CostAmt, q.StoreID, q.LocalID, q.IvmAcctID, q.Remark1, q.Remark2, q.iRow, IFNULL(e.DocumentID, '''') AS DocumentID, ',
         'IFNULL(i.ItemID, '''') AS ItemID, IFNULL(i.ColorID, '''') AS ColorID, IFNULL(i.SizeID, '''') AS SizeID, IFNULL(i.QtyUM1, 0) AS QtyIV1, ',
         'IFNULL(c.ItemName1, '''') AS ItemName1, IFNULL(c.UMID1, '''') AS UMID1, IFNULL(c.UMID2, '''') AS UMID2, IFNULL(l.LotNo, '''') AS LotNo ',
-        `From`, ' LEFT JOIN IM_tblEntryItem i ON i.RowID = q.IVDRowID LEFT JOIN GA_tblEntry e ON e.MRowID = q.IVmRowID ',
+        ' FROM (SELECT q.* ', `From`, ') q', ' LEFT JOIN IM_tblEntryItem i ON i.RowID = q.IVDRowID LEFT JOIN GA_tblEntry e ON e.MRowID = q.IVmRowID ',
         'LEFT JOIN CL_tblItemList c ON c.ItemID = i.ItemID LEFT JOIN CL_tblItemLot l ON l.LotID = q.LotID ORDER BY q.iRow');
     PREPARE IM_stmt FROM @IM_sql;
     EXECUTE IM_stmt USING @IM_arg;

@@ -180,7 +180,7 @@ BEGIN
         'IFNULL(c.Factor3, 1) AS Factor3, IFNULL(c.iDecUM1, 2) AS iDecUM1, IFNULL(c.iDecUM2, 2) AS iDecUM2, IFNULL(c.iDecUM3, 2) AS iDecUM3, ',
         'IFNULL(c.IsLotSeri, 0) AS IsLotSeri, IM_fnQtyRS(q.RowID) AS QtyUM1RS, CAST(0 AS DECIMAL(18,4)) AS QtyUM1MO, ',
         'CAST(0 AS DECIMAL(18,4)) AS QtyUM1OR, CAST(0 AS DECIMAL(18,4)) AS QtyUM1RM, IF(IM_fnQtyRS(q.RowID) <> 0, 1, 0) AS iLocked, ',
-        ''''' AS CellHint ', `From`,
+        ''''' AS CellHint ', ' FROM (SELECT q.* ', `From`, ') q',
         ' LEFT JOIN CL_tblItemList c ON c.ItemID = q.ItemID LEFT JOIN CL_tblItemLot l ON l.LotID = q.LotID ORDER BY q.iRow');
     PREPARE IM_stmt FROM @IM_sql;
     EXECUTE IM_stmt USING @IM_arg;

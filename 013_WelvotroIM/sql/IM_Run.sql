@@ -191,14 +191,14 @@ BEGIN
     SELECT d.ItemID, d.ColorID, d.SizeID, d.AbcID, d.LotID, StoreID AS StoreID, d.IvmAcctID, ABS(d.Dif) AS QtyUM1,
            CAST(0 AS DECIMAL(18,4)) AS QtyUM2, CAST(0 AS DECIMAL(18,4)) AS QtyUM3,
            IF(IFNULL(IsNoneAmt, 0) OR d.BalQty = 0, 0, ROUND(ABS(d.Dif) * d.BalAmt / d.BalQty, 2)) AS CostAmt, d.Dif > 0 AS IsInput
-      FROM (SELECT k.ItemID, k.ColorID, k.SizeID, k.AbcID, k.LotID, k.IvmAcctID, SUM(k.Cnt) - SUM(k.BalQty) AS Dif, SUM(k.BalQty) AS BalQty,
+      FROM (SELECT k.ItemID, k.ColorID, k.SizeID, k.AbcID, k.LotID, MAX(k.IvmAcctID) AS IvmAcctID, SUM(k.Cnt) - SUM(k.BalQty) AS Dif, SUM(k.BalQty) AS BalQty,
                    SUM(k.BalAmt) AS BalAmt
               FROM (SELECT r.ItemID, r.ColorID, r.SizeID, r.AbcID, r.LotID, r.IvmAcctID, r.QtyUM1 AS Cnt, 0 AS BalQty, 0 AS BalAmt
                       FROM IM_tblRecordItem r WHERE r.MRowID = vRec
                     UNION ALL
                     SELECT b.ItemID, b.ColorID, b.SizeID, b.AbcID, b.LotID, b.IvmAcctID, 0, b.QtyUM1, b.CostAmt FROM IM_ttBal b
                      WHERE EXISTS (SELECT 1 FROM IM_tblRecordItem r WHERE r.MRowID = vRec AND r.ItemID = b.ItemID)) k
-             GROUP BY k.ItemID, k.ColorID, k.SizeID, k.AbcID, k.LotID, k.IvmAcctID) d
+             GROUP BY k.ItemID, k.ColorID, k.SizeID, k.AbcID, k.LotID) d
      WHERE d.Dif <> 0 AND (IFNULL(iAdj, 9) = 9 OR (iAdj = 1 AND d.Dif < 0) OR (iAdj = 2 AND d.Dif > 0));
     CALL IM_spViewBal_Out();
 END //

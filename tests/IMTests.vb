@@ -1,0 +1,198 @@
+Imports DevExpress.XtraGrid.Views.Grid
+Imports Welvotro.IM
+
+' IM's screens from the menu and the rules their saves and calculations rest on: transfers write their stock lines out of one
+' store and into another, an IN takes what is left of an IX, requisitions keep what vouchers carried out of them, counts give
+' their adjustment lines, the average cost goes into the lines going out.
+<Collection("Program")>
+Public Class IMTests
+    Private Const Item = "T9MI", S1 = "T9MK1", S2 = "T9MK2", Acct = "T9M152"
+
+    Private Shared Sub Exec(sql As String)
+        With JS_SVR
+            .SqlCmdType = CommandType.Text
+            .SqlText = sql
+            .SqlParaClear()
+            .ExecNonTrans()
+        End With
+    End Sub
+
+    Private Shared Function Rows(sql As String) As String()
+        With JS_SVR
+            .SqlCmdType = CommandType.Text
+            .SqlText = sql
+            .SqlParaClear()
+            Return .ReturnDataTable().Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray()
+        End With
+    End Function
+
+    Private Shared Sub Clear()
+        Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1, UMID1, Factor1, iItem) VALUES ('" & Item & "', 'Hàng chuyển thử', 'KG', 1, 1)")
+        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('" & Acct & "', 'Kho thử', 0)")
+        Exec("INSERT IGNORE INTO CL_tblStoreList (StoreID, StoreName1) VALUES ('" & S1 & "', 'Kho một'), ('" & S2 & "', 'Kho hai')")
+        Exec("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, IsCustomer) VALUES ('T9MO', 'Đối tượng thử', 1)")
+        Exec("INSERT IGNORE INTO CL_tblItemIEMode (IEModeID, IEModeName1, iIEMode, TransID) VALUES ('T9MIT', 'Chuyển thử', 3, 'IT')")
+        For Each t In {"IM_tblEntry", "IM_tblMove", "IM_tblAlter", "IM_tblRequire", "IM_tblRecord", "GA_tblEntry"}
+            Exec("DELETE FROM " & t & " WHERE MRowID IN (SELECT MRowID FROM IM_tblEntryItem WHERE ItemID = '" & Item & "' UNION " &
+                 "SELECT MRowID FROM IM_tblRequireItem WHERE ItemID = '" & Item & "' UNION SELECT MRowID FROM IM_tblRecordItem WHERE ItemID = '" & Item & "')")
+        Next
+        For Each t In {"IM_tblEntryItem", "IM_tblMoveItem", "IM_tblRequireItem", "IM_tblRecordItem"}
+            Exec("DELETE FROM " & t & " WHERE ItemID = '" & Item & "'")
+        Next
+        JS_dtAcct = Nothing : JS_dtStore = Nothing : JS_dtObject = Nothing : JS_dtItem = Nothing
+    End Sub
+
+    ' A receipt (II) or issue (IE) of qty of the item in store at cost, dated day, saved as IM's voucher screen saves it.
+    Private Shared Function Stock(transID As String, store As String, qty As Decimal, cost As Decimal, day As Date, Optional rsLine As String = "") As IM_clsInside
+        Dim doc As New IM_clsInside With {.Trans = New JS_clsTrans With {.TransID = transID}, .iSave = 2, .SessionID = JS_Funs.JS_NewID}
+        doc.ListLoad(" WHERE (1=0)")
+        doc.ListAdd()("DocumentDate") = day
+        doc.ItemLoad(True)
+        Dim line = doc.ItemNew(False)
+        line("ItemID") = Item : line("StoreID") = store : line("IvmAcctID") = Acct : line("QtyUM1") = qty : line("CostAmt") = cost : line("IRSRowID") = rsLine
+        Assert.True(doc.ItemSave() AndAlso doc.ListSave())
+        Return doc
+    End Function
+
+    ' A transfer of transID (IT, IX, IN) with one line of qty from store s1 to s2, saved as IM's transfer screens save it.
+    Private Shared Function Move(transID As String, s1 As String, s2 As String, qty As Decimal, Optional fill As Action(Of IM_clsMove) = Nothing) As IM_clsMove
+        Dim doc As New IM_clsMove With {.Trans = New JS_clsTrans With {.TransID = transID}, .iSave = 2, .SessionID = JS_Funs.JS_NewID}
+        doc.ListLoad(" WHERE (1=0)")
+        doc.ListAdd()("BranchID2") = "B2"
+        doc.ItemLoad(True)
+        If fill Is Nothing Then
+            Dim line = doc.ItemNew()
+            line("ItemID") = Item : line("StoreID1") = s1 : line("StoreID2") = s2 : line("IvmAcctID") = Acct : line("QtyUM1") = qty
+        Else
+            fill(doc)
+        End If
+        Assert.True(doc.ItemSave() AndAlso doc.ListSave())
+        Return doc
+    End Function
+
+    Private Shared Function Bal(store As String) As Decimal
+        Return CDec(Rows("SELECT IM_fnQtyBal('" & Item & "', '', '', '" & store & "', '', 1)")(0))
+    End Function
+
+    <Fact>
+    Public Sub Screens_OpenFromTheMenuWithTheirLayouts()
+        For Each code In {"IA", "ID", "IEV", "IML", "IMZM", "IN", "IP", "IS", "IST", "IX", "IMZB", "IMZE"}
+            Dim screen = Session.Open(code)
+            Assert.True(screen.Visible, code)
+            screen.Dispose()
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub Transfer_EnteredOnItsScreen_TakesTheStockOutOfOneStoreIntoTheOtherAndComesBackOnReopen()
+        Clear()
+        Stock("II", S1, 10D, 1000D, Today)
+        Dim screen = Session.Open("IT")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "slkIEmodeID", "T9MIT")
+        Session.Enter(screen, "slkObjectID", "T9MO")
+        Session.Enter(screen, "slkObjectID2", "T9MO")
+        Session.Enter(screen, "txtMemo1", "Chuyển kho thử")
+        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(screen, {New KeyEventArgs(Keys.F8)})
+        Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
+        lines.SetRowCellValue(0, "ItemID", Item)
+        lines.SetRowCellValue(0, "StoreID1", S1)
+        lines.SetRowCellValue(0, "StoreID2", S2)
+        lines.SetRowCellValue(0, "IvmAcctID", Acct)
+        lines.SetRowCellValue(0, "QtyUM1", 4D)
+        Using Session.Answer(DialogResult.Cancel)
+            Session.Press(screen, "btnSave")
+        End Using
+        Assert.Equal(1, CType(screen, JS_Form).iStatus)
+        Assert.Equal({6D, 4D}, {Bal(S1), Bal(S2)})
+        Dim list = Session.Find(Of GridView)(Session.Open("IT"), "dgvList")
+        Assert.Contains("Chuyển kho thử", Enumerable.Range(0, list.RowCount).Select(Function(i) CStr(list.GetRowCellValue(i, "Memo1"))))
+    End Sub
+
+    <Fact>
+    Public Sub TransferIn_TakesWhatIsLeftOfTheIssueAndDeletingItGivesTheStockBack()
+        Clear()
+        Stock("II", S1, 10D, 1000D, Today)
+        Dim ix = Move("IX", S1, "", 8D)
+        Dim ixID = CStr(ix.ListPosition()("MRowID"))
+        Assert.Equal(2D, Bal(S1))
+        ' The IN's picker lists what is left of the IX's lines; the user ticks the line with the quantity to take in.
+        Dim left As Decimal = 0
+        Dim take = Sub(n As IM_clsMove, qty As Decimal)
+                       Dim pick As New IM_clsMoveGet With {.TransID1 = "IX", .TransID2 = "IN", .SessionID = n.SessionID}
+                       Exec("INSERT INTO CZ_tblSelectedList (SessionID, MRowID) VALUES ('" & n.SessionID & "', '" & ixID & "')")
+                       pick.Item_Get()
+                       left = CDec(pick.ItemData.Rows(0)("QtyUM1"))
+                       Exec("INSERT INTO CZ_tblItemList (SessionID, ItemID, QtyUM1, dRowID) VALUES ('" & n.SessionID & "', '" & Item & "', " &
+                            If(qty = 0, left, qty).ToString(Globalization.CultureInfo.InvariantCulture) & ", '" & CStr(pick.ItemData.Rows(0)("dRowID")) & "')")
+                       n.ItemIX_Get()
+                       n.ItemData.Rows(0)("StoreID2") = S2
+                   End Sub
+        Move("IN", "", S2, 0D, Sub(n) take(n, 5D))
+        Assert.Equal(8D, left)
+        Dim second = Move("IN", "", S2, 0D, Sub(n) take(n, 0D))
+        Assert.Equal(3D, left)
+        Assert.Equal(8D, Bal(S2))
+        ix.ListLoad(" WHERE (G.MRowID='" & ixID & "')")
+        Assert.Equal(100, CInt(ix.ListData.Rows(0)("ProgrIX")))
+        Assert.True(second.ListDel())
+        Assert.Equal(5D, Bal(S2))
+    End Sub
+
+    <Fact>
+    Public Sub Requisition_KeepsWhatVouchersCarriedOutAndCanNoLongerBeDeleted()
+        Clear()
+        Dim rs As New IM_clsRequire With {.Trans = New JS_clsTrans With {.TransID = "IS"}, .iSave = 2, .SessionID = JS_Funs.JS_NewID}
+        rs.ListLoad(" WHERE (1=0)")
+        rs.ListAdd()
+        rs.ItemLoad(True)
+        Dim line = rs.ItemNew()
+        line("ItemID") = Item : line("StoreID") = S1 : line("QtyUM1") = 6D
+        Assert.True(rs.ItemSave() AndAlso rs.ListSave())
+        rs.ItemLoad(False)
+        Dim rsLine = CStr(rs.ItemData.Rows(0)("RowID"))
+        Stock("II", S1, 10D, 1000D, Today)
+        Stock("IE", S1, 3D, 0D, Today, rsLine)
+        rs.ListLoad(" WHERE (R.MRowID='" & CStr(rs.ListPosition()("MRowID")) & "')")
+        Assert.Equal(50, CInt(rs.ListData.Rows(0)("ProgrRS")))
+        rs.ListDel()
+        Assert.Single(Rows("SELECT RowID FROM IM_tblRequireItem WHERE ItemID = '" & Item & "'"))
+    End Sub
+
+    <Fact>
+    Public Sub Count_GivesTheLinesThatBringTheBooksToWhatWasCounted()
+        Clear()
+        Stock("II", S1, 10D, 1000D, Today.AddDays(-1))
+        Dim rec As New IM_clsRecord With {.iSave = 2, .SessionID = JS_Funs.JS_NewID}
+        rec.ListLoad(" WHERE (1=0)")
+        rec.ListAdd()("StoreID") = S1
+        rec.ItemLoad(True)
+        Dim line = rec.ItemNew()
+        line("ItemID") = Item : line("StoreID") = S1 : line("QtyUM1") = 7D
+        Assert.True(rec.ItemSave() AndAlso rec.ListSave())
+        With JS_SVR
+            .SqlCmdType = CommandType.StoredProcedure
+            .SqlText = "IM_spInsideItem_IST"
+            .SqlParaClear()
+            .SqlParaAdd("@StoreID", S1) : .SqlParaAdd("@Date2", Today) : .SqlParaAdd("@iData", 0) : .SqlParaAdd("@iAdj", 9)
+            .SqlParaAdd("@IsNoneAmt", False) : .SqlParaAdd("@OutputName", "T9M")
+            Dim adj = .ReturnDataTable()
+            Assert.Equal({3D, 300D}, {CDec(adj.Rows(0)("QtyUM1")), CDec(adj.Rows(0)("CostAmt"))})
+            Assert.False(CBool(adj.Rows(0)("IsInput")))
+        End With
+    End Sub
+
+    <Fact>
+    Public Sub AverageCost_GoesIntoTheLinesOutAndTheTransferInTakesTheValueOfItsLineOut()
+        Clear()
+        Dim day = New Date(Today.Year, Today.Month, 1)
+        Stock("II", S1, 10D, 1000D, day) : Stock("II", S1, 10D, 3000D, day)
+        Stock("IE", S1, 5D, 0D, day)
+        Move("IT", S1, S2, 2D)
+        With New IM_clsViewAvg
+            .ParaFR.MenuID = "IMZ2" : .ParaFR.Date1 = day : .ParaFR.Date2 = day.AddMonths(1).AddDays(-1) : .ParaFR.iData = 0 : .ParaFR.IsFooterPrt = False
+            Assert.True(.RunAVG())
+        End With
+        Assert.Equal({"-1000", "-400", "400"}, Rows("SELECT CAST(IF(IsInput, 1, -1) * CostAmt AS SIGNED) FROM IM_tblEntryItem WHERE ItemID = '" & Item & "' AND (NOT IsInput OR StoreID = '" & S2 & "') ORDER BY 1"))
+    End Sub
+End Class
