@@ -160,6 +160,17 @@ Public Class IMTests
     End Sub
 
     <Fact>
+    Public Sub Ledger_ShowsEachLineOfTheItemWithItsRunningBalance()
+        Clear()
+        Stock("II", S1, 10D, 1000D, Today) : Stock("IE", S1, 4D, 400D, Today)
+        Dim screen = Session.Open("IM13")
+        Session.Find(Of AP.AP_ucPrintListed)(screen, "AP_ItemListed1").Text = Item
+        Session.Press(screen, "btnGrid")
+        Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
+        Assert.Equal({"10 1000", "6 600"}, Enumerable.Range(0, grid.RowCount).Select(Function(i) CInt(grid.GetRowCellValue(i, "QtyEnd")) & " " & CInt(grid.GetRowCellValue(i, "AmtEnd"))))
+    End Sub
+
+    <Fact>
     Public Sub Count_GivesTheLinesThatBringTheBooksToWhatWasCounted()
         Clear()
         Stock("II", S1, 10D, 1000D, Today.AddDays(-1))

@@ -1,7 +1,7 @@
 -- IM's calculations over the stock lines (IM_tblEntryItem): weighted average cost for a period (IMZ1/IMZ2, IM_clsViewAvg) written
 -- into the lines going out, the zero-stock clean-up voucher (IM_spViewAvg_Scale, its accounts by item group in IM_tblViewScale),
 -- the lines of clean-up and count-adjustment vouchers (IMZA/IMZB, IST), revaluation (IMZE), data checks (IMZ3), and the
--- receipt/issue lines of the other getters of IM_frmInside.
+-- receipt/issue lines of the other getters of IM_frmInside. A data layer (iData) takes its own documents and the common ones (1).
 
 CREATE TABLE IM_tblViewScale (
     ItemGrpID  VARCHAR(50) NOT NULL PRIMARY KEY,
@@ -27,7 +27,7 @@ BEGIN
              + IF(e.DocumentDate >= Date1 AND i.IsInput AND NOT (e.TransID IN ('IT', 'IN') OR (IsExpII AND e.TransID = 'II')), i.CostAmt, 0)) AS Amt,
            CAST(0 AS DECIMAL(24,8)) AS AvgCost
       FROM IM_tblEntryItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID
-     WHERE e.DocumentDate <= Date2 AND (IFNULL(iData, 0) = 0 OR e.iData = iData)
+     WHERE e.DocumentDate <= Date2 AND e.iData IN (1, IFNULL(iData, e.iData))
        AND (NOT IFNULL(IsBranch, 0) OR IFNULL(BranchID, '') = '' OR e.BranchID = BranchID)
      GROUP BY i.ItemID, i.ColorID, i.SizeID, IF(IsAcct, i.IvmAcctID, ''), IF(IsLot, i.LotID, ''), IF(IsBranch, e.BranchID, '');
     UPDATE IM_ttAvg a SET a.AvgCost = IF(a.Qty = 0, 0, a.Amt / a.Qty);
@@ -48,7 +48,7 @@ BEGIN
           JOIN IM_ttAvg a ON a.ItemID = i.ItemID AND a.ColorID = i.ColorID AND a.SizeID = i.SizeID AND a.IvmAcctID = IF(vAcct, i.IvmAcctID, '')
                          AND a.LotID = IF(vLot, i.LotID, '') AND a.BranchID = IF(vBr, e.BranchID, '')
            SET i.CostAmt = ROUND(i.QtyUM1 * a.AvgCost, 2)
-         WHERE e.DocumentDate BETWEEN Date1 AND Date2 AND (IFNULL(iData, 0) = 0 OR e.iData = iData) AND a.Qty <> 0
+         WHERE e.DocumentDate BETWEEN Date1 AND Date2 AND e.iData IN (1, IFNULL(iData, e.iData)) AND a.Qty <> 0
            AND (NOT i.IsInput OR (IFNULL(IsExpII, 0) AND e.TransID = 'II'));
         UPDATE IM_tblEntryItem i JOIN IM_tblEntryItem o ON o.RowID = CONCAT(LEFT(i.RowID, 18), '.0') AND o.MRowID = i.MRowID
            SET i.CostAmt = o.CostAmt
@@ -75,7 +75,7 @@ BEGIN
     SELECT i.ItemID, i.ColorID, i.SizeID, i.StoreID, i.IvmAcctID, IF(IFNULL(IsLot, 0), i.LotID, '') AS LotID,
            SUM(IF(i.IsInput, 1, -1) * i.QtyUM1) AS Qty, SUM(IF(i.IsInput, 1, -1) * i.CostAmt) AS Amt
       FROM IM_tblEntryItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID
-     WHERE e.DocumentDate <= DocumentDate AND (IFNULL(iData, 0) = 0 OR e.iData = iData)
+     WHERE e.DocumentDate <= DocumentDate AND e.iData IN (1, IFNULL(iData, e.iData))
        AND (NOT IFNULL(IsBranch, 0) OR IFNULL(BranchID, '') = '' OR e.BranchID = BranchID)
      GROUP BY i.ItemID, i.ColorID, i.SizeID, i.StoreID, i.IvmAcctID, IF(IFNULL(IsLot, 0), i.LotID, '');
     IF EXISTS (SELECT 1 FROM IM_ttScale s WHERE s.Qty = 0 AND s.Amt <> 0) THEN
@@ -130,7 +130,7 @@ BEGIN
            SUM(IF(i.IsInput, 1, -1) * i.QtyUM1) AS QtyUM1, SUM(IF(i.IsInput, 1, -1) * i.QtyUM2) AS QtyUM2,
            SUM(IF(i.IsInput, 1, -1) * i.QtyUM3) AS QtyUM3, SUM(IF(i.IsInput, 1, -1) * i.CostAmt) AS CostAmt
       FROM IM_tblEntryItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID
-     WHERE e.DocumentDate <= DATE(IFNULL(Date2, NOW())) AND (IFNULL(iData, 0) = 0 OR e.iData = iData)
+     WHERE e.DocumentDate <= DATE(IFNULL(Date2, NOW())) AND e.iData IN (1, IFNULL(iData, e.iData))
        AND (IFNULL(StoreID, '') = '' OR i.StoreID = StoreID)
      GROUP BY i.ItemID, i.ColorID, i.SizeID, i.AbcID, i.LotID, i.StoreID, i.IvmAcctID;
 END //

@@ -1,0 +1,157 @@
+-- IM's stock reports over the stock lines (IM_tblEntryItem with their documents): the trial balance (IM11: A opening, B in,
+-- C out, D closing), the stock at a date (IM12) and the stock ledger and card (IM13, IM14). A filter left empty takes every code;
+-- * stands for any text. Each also leaves its rows in z<OutputName>_IM_tmp<report>2 for the pivot. A data layer (iData) takes its
+-- own documents and the common ones (1).
+
+DELIMITER //
+
+CREATE FUNCTION IM_fnIn(pValue VARCHAR(250), pFilter VARCHAR(250)) RETURNS BOOLEAN DETERMINISTIC
+BEGIN
+    RETURN IFNULL(pFilter, '') IN ('', '%', '*') OR pValue LIKE REPLACE(pFilter, '*', '%');
+END //
+
+-- The stock lines dated up to Date2 that the filters take, with their documents, items and the keys the report groups by
+-- (a flag off puts '' in its key), in IM_ttRpt.
+CREATE PROCEDURE IM_spRpt_Lines(IN Date2 DATE, IN BranchID VARCHAR(10), IN IsBranch BOOLEAN, IN iData TINYINT, IN IvmAcctID VARCHAR(250),
+    IN StoreID VARCHAR(250), IN LocalID VARCHAR(250), IN ItemGrpID VARCHAR(250), IN ItemID VARCHAR(250), IN AbcID VARCHAR(250),
+    IN ColorID VARCHAR(250), IN SizeID VARCHAR(250), IN IsAcct BOOLEAN, IN IsStore BOOLEAN, IN IsLocal BOOLEAN, IN IsAbc BOOLEAN,
+    IN IsColor BOOLEAN, IN IsSize BOOLEAN, IN IsLot BOOLEAN)
+BEGIN
+    DROP TEMPORARY TABLE IF EXISTS IM_ttRpt;
+    CREATE TEMPORARY TABLE IM_ttRpt AS
+    SELECT e.MRowID, e.DocumentID, e.DocumentDate, e.TransID, e.Memo1, e.ObjectID, e.BranchID, e.CreatedDate, i.RowID, i.IsInput,
+           i.ItemID, IFNULL(c.ItemName1, '') AS ItemName1, IFNULL(c.ItemGrpID, '') AS ItemGrpID, IFNULL(c.UMID1, '') AS UMID1,
+           IFNULL(c.UMID2, '') AS UMID2, IFNULL(c.UMID3, '') AS UMID3,
+           IF(IFNULL(IsAcct, 0), i.IvmAcctID, '') AS IvmAcctID, IF(IFNULL(IsStore, 0), i.StoreID, '') AS StoreID,
+           IF(IFNULL(IsLocal, 0), i.LocalID, '') AS LocalID, IF(IFNULL(IsAbc, 0), i.AbcID, '') AS AbcID,
+           IF(IFNULL(IsColor, 0), i.ColorID, '') AS ColorID, IF(IFNULL(IsSize, 0), i.SizeID, '') AS SizeID,
+           IF(IFNULL(IsLot, 0), i.LotID, '') AS LotID, i.QtyUM1, i.QtyUM2, i.QtyUM3, i.CostAmt, i.Remark1
+      FROM IM_tblEntryItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID LEFT JOIN CL_tblItemList c ON c.ItemID = i.ItemID
+     WHERE e.DocumentDate <= Date2 AND e.iData IN (1, IFNULL(iData, e.iData))
+       AND (NOT IFNULL(IsBranch, 0) OR IFNULL(BranchID, '') = '' OR e.BranchID = BranchID)
+       AND IM_fnIn(i.IvmAcctID, IvmAcctID) AND IM_fnIn(i.StoreID, StoreID) AND IM_fnIn(i.LocalID, LocalID)
+       AND IM_fnIn(IFNULL(c.ItemGrpID, ''), ItemGrpID) AND IM_fnIn(i.ItemID, ItemID) AND IM_fnIn(i.AbcID, AbcID)
+       AND IM_fnIn(i.ColorID, ColorID) AND IM_fnIn(i.SizeID, SizeID);
+END //
+
+-- Leaves the rows of table IM_ttOut in z<OutputName>_<Name> for the pivot.
+CREATE PROCEDURE IM_spRpt_Keep(IN OutputName VARCHAR(100), IN Name VARCHAR(50))
+BEGIN
+    IF IFNULL(OutputName, '') <> '' THEN
+        SET @IM_t = REPLACE(CONCAT('z', OutputName, '_', Name), '`', '``');
+        SET @IM_sql = CONCAT('DROP TABLE IF EXISTS `', @IM_t, '`');
+        PREPARE IM_stmt FROM @IM_sql; EXECUTE IM_stmt; DEALLOCATE PREPARE IM_stmt;
+        SET @IM_sql = CONCAT('CREATE TABLE `', @IM_t, '` AS SELECT o.* FROM IM_ttOut o');
+        PREPARE IM_stmt FROM @IM_sql; EXECUTE IM_stmt; DEALLOCATE PREPARE IM_stmt;
+    END IF;
+END //
+
+-- Trial balance from Date1 to Date2: opening (A), in (B), out (C), closing (D) in units 1-3 and value, with the unit costs.
+-- NoneMove 2 keeps every item, 1 drops those with no movement, 0 drops those with nothing at all; IsTransOnly leaves transfers out
+-- of the ins and outs.
+CREATE PROCEDURE IM_rpt11Trial(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN BranchID VARCHAR(10), IN IvmAcctID VARCHAR(250),
+    IN StoreID VARCHAR(250), IN LocalID VARCHAR(250), IN ItemGrpID VARCHAR(250), IN ItemID VARCHAR(250), IN AbcID VARCHAR(250),
+    IN ColorID VARCHAR(250), IN SizeID VARCHAR(250), IN SOID VARCHAR(250), IN iData TINYINT, IN IsAcct BOOLEAN, IN IsStore BOOLEAN,
+    IN IsLocal BOOLEAN, IN IsAbc BOOLEAN, IN IsColor BOOLEAN, IN IsSize BOOLEAN, IN IsLot BOOLEAN, IN IsSS BOOLEAN, IN IsSO BOOLEAN,
+    IN IsQty BOOLEAN, IN NoneMove TINYINT, IN IsTransOnly BOOLEAN, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
+BEGIN
+    CALL IM_spRpt_Lines(Date2, BranchID, IsBranch, iData, IvmAcctID, StoreID, LocalID, ItemGrpID, ItemID, AbcID, ColorID, SizeID,
+         IsAcct, IsStore, IsLocal, IsAbc, IsColor, IsSize, IsLot);
+    DROP TEMPORARY TABLE IF EXISTS IM_ttOut;
+    CREATE TEMPORARY TABLE IM_ttOut AS
+    SELECT t.*, IF(t.AQtyUM1 = 0, 0, t.ACostAmt / t.AQtyUM1) AS ACostUM1, IF(t.AQtyUM2 = 0, 0, t.ACostAmt / t.AQtyUM2) AS ACostUM2,
+           IF(t.AQtyUM3 = 0, 0, t.ACostAmt / t.AQtyUM3) AS ACostUM3, IF(t.BQtyUM1 = 0, 0, t.BCostAmt / t.BQtyUM1) AS BCostUM1,
+           IF(t.BQtyUM2 = 0, 0, t.BCostAmt / t.BQtyUM2) AS BCostUM2, IF(t.BQtyUM3 = 0, 0, t.BCostAmt / t.BQtyUM3) AS BCostUM3,
+           IF(t.CQtyUM1 = 0, 0, t.CCostAmt / t.CQtyUM1) AS CCostUM1, IF(t.CQtyUM2 = 0, 0, t.CCostAmt / t.CQtyUM2) AS CCostUM2,
+           IF(t.CQtyUM3 = 0, 0, t.CCostAmt / t.CQtyUM3) AS CCostUM3,
+           t.AQtyUM1 + t.BQtyUM1 - t.CQtyUM1 AS DQtyUM1, t.AQtyUM2 + t.BQtyUM2 - t.CQtyUM2 AS DQtyUM2,
+           t.AQtyUM3 + t.BQtyUM3 - t.CQtyUM3 AS DQtyUM3, t.ACostAmt + t.BCostAmt - t.CCostAmt AS DCostAmt,
+           IF(t.AQtyUM1 + t.BQtyUM1 - t.CQtyUM1 = 0, 0, (t.ACostAmt + t.BCostAmt - t.CCostAmt) / (t.AQtyUM1 + t.BQtyUM1 - t.CQtyUM1)) AS DCostUM1,
+           IF(t.AQtyUM2 + t.BQtyUM2 - t.CQtyUM2 = 0, 0, (t.ACostAmt + t.BCostAmt - t.CCostAmt) / (t.AQtyUM2 + t.BQtyUM2 - t.CQtyUM2)) AS DCostUM2,
+           IF(t.AQtyUM3 + t.BQtyUM3 - t.CQtyUM3 = 0, 0, (t.ACostAmt + t.BCostAmt - t.CCostAmt) / (t.AQtyUM3 + t.BQtyUM3 - t.CQtyUM3)) AS DCostUM3
+      FROM (SELECT r.ItemID, MAX(r.ItemName1) AS ItemName1, MAX(r.ItemGrpID) AS ItemGrpID, MAX(r.UMID1) AS UMID1, MAX(r.UMID2) AS UMID2,
+                   MAX(r.UMID3) AS UMID3, r.IvmAcctID, r.StoreID, r.LocalID, r.AbcID, r.ColorID, r.SizeID, r.LotID,
+                   SUM(IF(r.DocumentDate < Date1, IF(r.IsInput, 1, -1) * r.QtyUM1, 0)) AS AQtyUM1,
+                   SUM(IF(r.DocumentDate < Date1, IF(r.IsInput, 1, -1) * r.QtyUM2, 0)) AS AQtyUM2,
+                   SUM(IF(r.DocumentDate < Date1, IF(r.IsInput, 1, -1) * r.QtyUM3, 0)) AS AQtyUM3,
+                   SUM(IF(r.DocumentDate < Date1, IF(r.IsInput, 1, -1) * r.CostAmt, 0)) AS ACostAmt,
+                   SUM(IF(r.DocumentDate >= Date1 AND r.IsInput AND NOT (IFNULL(IsTransOnly, 0) AND r.TransID IN ('IT', 'IX', 'IN')), r.QtyUM1, 0)) AS BQtyUM1,
+                   SUM(IF(r.DocumentDate >= Date1 AND r.IsInput AND NOT (IFNULL(IsTransOnly, 0) AND r.TransID IN ('IT', 'IX', 'IN')), r.QtyUM2, 0)) AS BQtyUM2,
+                   SUM(IF(r.DocumentDate >= Date1 AND r.IsInput AND NOT (IFNULL(IsTransOnly, 0) AND r.TransID IN ('IT', 'IX', 'IN')), r.QtyUM3, 0)) AS BQtyUM3,
+                   SUM(IF(r.DocumentDate >= Date1 AND r.IsInput AND NOT (IFNULL(IsTransOnly, 0) AND r.TransID IN ('IT', 'IX', 'IN')), r.CostAmt, 0)) AS BCostAmt,
+                   SUM(IF(r.DocumentDate >= Date1 AND NOT r.IsInput AND NOT (IFNULL(IsTransOnly, 0) AND r.TransID IN ('IT', 'IX', 'IN')), r.QtyUM1, 0)) AS CQtyUM1,
+                   SUM(IF(r.DocumentDate >= Date1 AND NOT r.IsInput AND NOT (IFNULL(IsTransOnly, 0) AND r.TransID IN ('IT', 'IX', 'IN')), r.QtyUM2, 0)) AS CQtyUM2,
+                   SUM(IF(r.DocumentDate >= Date1 AND NOT r.IsInput AND NOT (IFNULL(IsTransOnly, 0) AND r.TransID IN ('IT', 'IX', 'IN')), r.QtyUM3, 0)) AS CQtyUM3,
+                   SUM(IF(r.DocumentDate >= Date1 AND NOT r.IsInput AND NOT (IFNULL(IsTransOnly, 0) AND r.TransID IN ('IT', 'IX', 'IN')), r.CostAmt, 0)) AS CCostAmt
+              FROM IM_ttRpt r
+             GROUP BY r.ItemID, r.IvmAcctID, r.StoreID, r.LocalID, r.AbcID, r.ColorID, r.SizeID, r.LotID) t;
+    IF IFNULL(NoneMove, 2) < 2 THEN
+        DELETE o FROM IM_ttOut o WHERE o.BQtyUM1 = 0 AND o.CQtyUM1 = 0 AND o.BCostAmt = 0 AND o.CCostAmt = 0
+           AND (NoneMove = 1 OR (o.AQtyUM1 = 0 AND o.ACostAmt = 0));
+    END IF;
+    CALL IM_spRpt_Keep(OutputName, 'IM_tmp11Trial2');
+    SELECT o.* FROM IM_ttOut o ORDER BY o.ItemID, o.IvmAcctID, o.StoreID, o.LocalID, o.AbcID, o.ColorID, o.SizeID, o.LotID;
+    DROP TEMPORARY TABLE IF EXISTS IM_ttOut;
+    DROP TEMPORARY TABLE IF EXISTS IM_ttRpt;
+END //
+
+-- The stock at Date2 (D: quantity in units 1-3, value, unit costs) of each item and the keys the flags choose.
+CREATE PROCEDURE IM_rpt12End(IN SessionID VARCHAR(50), IN Date2 DATE, IN BranchID VARCHAR(10), IN IvmAcctID VARCHAR(250),
+    IN StoreID VARCHAR(250), IN LocalID VARCHAR(250), IN ItemGrpID VARCHAR(250), IN ItemID VARCHAR(250), IN AbcID VARCHAR(250),
+    IN ColorID VARCHAR(250), IN SizeID VARCHAR(250), IN SOID VARCHAR(250), IN iData TINYINT, IN IsQty BOOLEAN, IN IsAcct BOOLEAN,
+    IN IsStore BOOLEAN, IN IsLocal BOOLEAN, IN IsAbc BOOLEAN, IN IsColor BOOLEAN, IN IsSize BOOLEAN, IN IsLot BOOLEAN, IN IsSS BOOLEAN,
+    IN IsSO BOOLEAN, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
+BEGIN
+    CALL IM_spRpt_Lines(Date2, BranchID, IsBranch, iData, IvmAcctID, StoreID, LocalID, ItemGrpID, ItemID, AbcID, ColorID, SizeID,
+         IsAcct, IsStore, IsLocal, IsAbc, IsColor, IsSize, IsLot);
+    DROP TEMPORARY TABLE IF EXISTS IM_ttOut;
+    CREATE TEMPORARY TABLE IM_ttOut AS
+    SELECT t.*, IF(t.DQtyUM1 = 0, 0, t.DCostAmt / t.DQtyUM1) AS DCostUM1, IF(t.DQtyUM2 = 0, 0, t.DCostAmt / t.DQtyUM2) AS DCostUM2,
+           IF(t.DQtyUM3 = 0, 0, t.DCostAmt / t.DQtyUM3) AS DCostUM3
+      FROM (SELECT r.ItemID, MAX(r.ItemName1) AS ItemName1, MAX(r.ItemGrpID) AS ItemGrpID, MAX(r.UMID1) AS UMID1, MAX(r.UMID2) AS UMID2,
+                   MAX(r.UMID3) AS UMID3, r.IvmAcctID, r.StoreID, r.LocalID, r.AbcID, r.ColorID, r.SizeID, r.LotID,
+                   SUM(IF(r.IsInput, 1, -1) * r.QtyUM1) AS DQtyUM1, SUM(IF(r.IsInput, 1, -1) * r.QtyUM2) AS DQtyUM2,
+                   SUM(IF(r.IsInput, 1, -1) * r.QtyUM3) AS DQtyUM3, SUM(IF(r.IsInput, 1, -1) * r.CostAmt) AS DCostAmt
+              FROM IM_ttRpt r
+             GROUP BY r.ItemID, r.IvmAcctID, r.StoreID, r.LocalID, r.AbcID, r.ColorID, r.SizeID, r.LotID) t
+     WHERE t.DQtyUM1 <> 0 OR t.DCostAmt <> 0;
+    CALL IM_spRpt_Keep(OutputName, 'IM_tmp12End2');
+    SELECT o.* FROM IM_ttOut o ORDER BY o.ItemID, o.IvmAcctID, o.StoreID, o.LocalID, o.AbcID, o.ColorID, o.SizeID, o.LotID;
+    DROP TEMPORARY TABLE IF EXISTS IM_ttOut;
+    DROP TEMPORARY TABLE IF EXISTS IM_ttRpt;
+END //
+
+-- The stock ledger from Date1 to Date2: for each item (and chosen keys) an opening row, then each line in or out in date order
+-- with the running balance (QtyEnd, AmtEnd).
+CREATE PROCEDURE IM_rpt13Ledger(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN BranchID VARCHAR(10), IN IvmAcctID VARCHAR(250),
+    IN StoreID VARCHAR(250), IN LocalID VARCHAR(250), IN ItemGrpID VARCHAR(250), IN ItemID VARCHAR(250), IN AbcID VARCHAR(250),
+    IN ColorID VARCHAR(250), IN SizeID VARCHAR(250), IN iData TINYINT, IN IsAcct BOOLEAN, IN IsStore BOOLEAN, IN IsLocal BOOLEAN,
+    IN IsAbc BOOLEAN, IN IsColor BOOLEAN, IN IsSize BOOLEAN, IN IsQty BOOLEAN, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN,
+    IN OutputName VARCHAR(100))
+BEGIN
+    CALL IM_spRpt_Lines(Date2, BranchID, IsBranch, iData, IvmAcctID, StoreID, LocalID, ItemGrpID, ItemID, AbcID, ColorID, SizeID,
+         IsAcct, IsStore, IsLocal, IsAbc, IsColor, IsSize, 0);
+    DROP TEMPORARY TABLE IF EXISTS IM_ttOut;
+    CREATE TEMPORARY TABLE IM_ttOut AS
+    SELECT x.*, SUM(x.QtyIn - x.QtyOut) OVER w AS QtyEnd, SUM(x.AmtIn - x.AmtOut) OVER w AS AmtEnd
+      FROM (SELECT r.ItemID, MAX(r.ItemName1) AS ItemName1, MAX(r.UMID1) AS UMID1, r.IvmAcctID, r.StoreID, r.LocalID, r.AbcID, r.ColorID,
+                   r.SizeID, '' AS MRowID, '' AS DocumentID, Date1 AS DocumentDate, '' AS TransID, N'Tồn đầu kỳ' AS Memo1, '' AS ObjectID,
+                   0 AS iSort, CAST(NULL AS DATETIME) AS CreatedDate, SUM(IF(r.IsInput, 1, -1) * r.QtyUM1) AS QtyIn,
+                   CAST(0 AS DECIMAL(18,4)) AS QtyOut, SUM(IF(r.IsInput, 1, -1) * r.CostAmt) AS AmtIn, CAST(0 AS DECIMAL(18,4)) AS AmtOut
+              FROM IM_ttRpt r WHERE r.DocumentDate < Date1
+             GROUP BY r.ItemID, r.IvmAcctID, r.StoreID, r.LocalID, r.AbcID, r.ColorID, r.SizeID
+            UNION ALL
+            SELECT r.ItemID, r.ItemName1, r.UMID1, r.IvmAcctID, r.StoreID, r.LocalID, r.AbcID, r.ColorID, r.SizeID, r.MRowID, r.DocumentID,
+                   r.DocumentDate, r.TransID, r.Memo1, r.ObjectID, 1, r.CreatedDate, IF(r.IsInput, r.QtyUM1, 0), IF(r.IsInput, 0, r.QtyUM1),
+                   IF(r.IsInput, r.CostAmt, 0), IF(r.IsInput, 0, r.CostAmt)
+              FROM IM_ttRpt r WHERE r.DocumentDate >= Date1) x
+    WINDOW w AS (PARTITION BY x.ItemID, x.IvmAcctID, x.StoreID, x.LocalID, x.AbcID, x.ColorID, x.SizeID
+                 ORDER BY x.iSort, x.DocumentDate, x.CreatedDate, x.DocumentID, x.QtyOut ROWS UNBOUNDED PRECEDING);
+    CALL IM_spRpt_Keep(OutputName, 'IM_tmp13Ledger2');
+    SELECT o.* FROM IM_ttOut o
+     ORDER BY o.ItemID, o.IvmAcctID, o.StoreID, o.LocalID, o.AbcID, o.ColorID, o.SizeID, o.iSort, o.DocumentDate, o.CreatedDate, o.DocumentID;
+    DROP TEMPORARY TABLE IF EXISTS IM_ttOut;
+    DROP TEMPORARY TABLE IF EXISTS IM_ttRpt;
+END //
+
+DELIMITER ;
