@@ -155,3 +155,62 @@ BEGIN
 END //
 
 DELIMITER ;
+
+DELIMITER //
+
+-- The lines in (IsIn) and/or out (IsOut; IsAway: of transfers only) from Date1 to Date2 that the filters take, one row a line: B in, C out (quantity and value),
+-- left in z<OutputName>_<Name> too.
+CREATE PROCEDURE IM_spRpt_List(IN Date1 DATE, IN Date2 DATE, IN TransID VARCHAR(250), IN ObjectID VARCHAR(250), IN IEModeID VARCHAR(250),
+    IN IvmAcctID VARCHAR(250), IN StoreID VARCHAR(250), IN LocalID VARCHAR(250), IN ItemGrpID VARCHAR(250), IN ItemID VARCHAR(250),
+    IN iData TINYINT, IN IsIn BOOLEAN, IN IsOut BOOLEAN, IN IsAway BOOLEAN, IN OutputName VARCHAR(100), IN Name VARCHAR(50))
+BEGIN
+    CALL IM_spRpt_Lines(Date2, '', 0, iData, IvmAcctID, StoreID, LocalID, ItemGrpID, ItemID, '', '', '', 1, 1, 1, 1, 1, 1, 1);
+    DROP TEMPORARY TABLE IF EXISTS IM_ttOut;
+    CREATE TEMPORARY TABLE IM_ttOut AS
+    SELECT r.MRowID, r.DocumentID, r.DocumentDate, r.TransID, r.Memo1, r.ObjectID, IFNULL(o.ObjectName1, '') AS ObjectName1,
+           IFNULL(m.IEModeID, IFNULL(v.IEModeID, '')) AS IEModeID, r.BranchID, r.ItemID, r.ItemName1, r.ItemGrpID, r.IvmAcctID, r.StoreID,
+           r.LocalID, r.AbcID, r.ColorID, r.SizeID, r.LotID, r.UMID1, r.UMID2, IF(r.IsInput, r.QtyUM1, 0) AS BQtyUM1,
+           IF(r.IsInput, r.QtyUM2, 0) AS BQtyUM2, IF(r.IsInput, r.CostAmt, 0) AS BCostAmt, IF(r.IsInput, 0, r.QtyUM1) AS CQtyUM1,
+           IF(r.IsInput, 0, r.QtyUM2) AS CQtyUM2, IF(r.IsInput, 0, r.CostAmt) AS CCostAmt, r.Remark1
+      FROM IM_ttRpt r LEFT JOIN CL_tblObjectList o ON o.ObjectID = r.ObjectID LEFT JOIN IM_tblEntry m ON m.MRowID = r.MRowID
+      LEFT JOIN IM_tblMove v ON v.MRowID = r.MRowID
+     WHERE r.DocumentDate >= Date1 AND IM_fnIn(r.TransID, TransID) AND IM_fnIn(r.ObjectID, ObjectID)
+       AND IM_fnIn(IFNULL(m.IEModeID, IFNULL(v.IEModeID, '')), IEModeID) AND ((IsIn AND r.IsInput) OR (IsOut AND NOT r.IsInput))
+       AND (NOT IFNULL(IsAway, 0) OR r.TransID IN ('IT', 'IX', 'IN'));
+    CALL IM_spRpt_Keep(OutputName, Name);
+    SELECT o.* FROM IM_ttOut o ORDER BY o.DocumentDate, o.DocumentID, o.ItemID;
+    DROP TEMPORARY TABLE IF EXISTS IM_ttOut;
+    DROP TEMPORARY TABLE IF EXISTS IM_ttRpt;
+END //
+
+CREATE PROCEDURE IM_rpt15ImpExp(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN TransID VARCHAR(250), IN ObjectID VARCHAR(250),
+    IN IEModeID VARCHAR(250), IN IvmAcctID VARCHAR(250), IN StoreID VARCHAR(250), IN LocalID VARCHAR(250), IN ItemGrpID VARCHAR(250),
+    IN ItemID VARCHAR(250), IN iData TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
+BEGIN
+    CALL IM_spRpt_List(Date1, Date2, TransID, ObjectID, IEModeID, IvmAcctID, StoreID, LocalID, ItemGrpID, ItemID, iData, 1, 1, 0, OutputName, 'IM_tmp15ImpExp2');
+END //
+
+CREATE PROCEDURE IM_rpt71Import(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN TransID VARCHAR(250), IN ObjectID VARCHAR(250),
+    IN StoreID VARCHAR(250), IN LocalID VARCHAR(250), IN ItemGrpID VARCHAR(250), IN ItemID VARCHAR(250), IN SOID VARCHAR(250),
+    IN IsReturn BOOLEAN, IN CreatorID VARCHAR(20), IN OutputName VARCHAR(100))
+BEGIN
+    CALL IM_spRpt_List(Date1, Date2, TransID, ObjectID, '', '', StoreID, LocalID, ItemGrpID, ItemID, NULL, 1, 0, 0, OutputName, 'IM_tmp71Import');
+END //
+
+CREATE PROCEDURE IM_rpt72Export(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN TransID VARCHAR(250), IN ObjectID VARCHAR(250),
+    IN StoreID VARCHAR(250), IN LocalID VARCHAR(250), IN ItemGrpID VARCHAR(250), IN ItemID VARCHAR(250), IN SOID VARCHAR(250),
+    IN IsReturn BOOLEAN, IN CreatorID VARCHAR(20), IN OutputName VARCHAR(100))
+BEGIN
+    CALL IM_spRpt_List(Date1, Date2, TransID, ObjectID, '', '', StoreID, LocalID, ItemGrpID, ItemID, NULL, 0, 1, 0, OutputName, 'IM_tmp72Export');
+END //
+
+-- IsAway: only the lines of transfers (goods that went away to or came from another store or branch).
+CREATE PROCEDURE IM_rpt73ImpExp(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN TransID VARCHAR(250), IN ObjectID VARCHAR(250),
+    IN StoreID VARCHAR(250), IN LocalID VARCHAR(250), IN ItemGrpID VARCHAR(250), IN ItemID VARCHAR(250), IN SOID VARCHAR(250),
+    IN IsAway BOOLEAN, IN IsReturn BOOLEAN, IN CreatorID VARCHAR(20), IN OutputName VARCHAR(100))
+BEGIN
+    CALL IM_spRpt_List(Date1, Date2, TransID, ObjectID, '', '', StoreID, LocalID, ItemGrpID, ItemID, NULL, 1, 1, IsAway, OutputName,
+         'IM_tmp73ImpExp');
+END //
+
+DELIMITER ;
