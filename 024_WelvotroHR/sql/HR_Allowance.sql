@@ -31,16 +31,17 @@ CREATE TABLE HR_tblAllowance (
     ProjID         VARCHAR(50)   NOT NULL DEFAULT '',
     JobID          VARCHAR(50)   NOT NULL DEFAULT '',
     CostID         VARCHAR(50)   NOT NULL DEFAULT '',
+    MenuID         VARCHAR(10)   NOT NULL DEFAULT 'HRA',
     CreatorID      VARCHAR(20)   NOT NULL DEFAULT '',
     CreatedDate    DATETIME      NOT NULL DEFAULT CURRENT_TIMESTAMP
 );
 
 DELIMITER //
 
--- The Where (from the screens and the combo) names the table's columns.
+-- The Where (from the screens and the combo) names the table's columns, bare or as E.; MenuID is the screen that added the row (HRA, HRG).
 CREATE PROCEDURE HR_spAllowance_Find(IN UserID VARCHAR(20), IN MenuID VARCHAR(10), IN `Where` TEXT)
 BEGIN
-    SET @HR_sql = CONCAT('SELECT * FROM HR_tblAllowance ', IFNULL(`Where`, ''), ' ORDER BY iOrder, AllowanceID');
+    SET @HR_sql = CONCAT('SELECT E.* FROM HR_tblAllowance E ', IFNULL(`Where`, ''), ' ORDER BY E.iOrder, E.AllowanceID');
     PREPARE HR_stmt FROM @HR_sql;
     EXECUTE HR_stmt;
     DEALLOCATE PREPARE HR_stmt;
@@ -53,7 +54,7 @@ CREATE PROCEDURE HR_spAllowance_Save(IN AllowanceID VARCHAR(20), IN AllowanceNam
     IN SalaryAcctID VARCHAR(20), IN ExpAcctID VARCHAR(20), IN ProjID VARCHAR(50), IN JobID VARCHAR(50), IN CostID VARCHAR(50),
     IN CreatorID VARCHAR(20), IN MenuID VARCHAR(10), IN iSave TINYINT)
 BEGIN
-    INSERT INTO HR_tblAllowance (AllowanceID, CreatorID) VALUES (AllowanceID, IFNULL(CreatorID, ''))
+    INSERT INTO HR_tblAllowance (AllowanceID, MenuID, CreatorID) VALUES (AllowanceID, IFNULL(MenuID, 'HRA'), IFNULL(CreatorID, ''))
     ON DUPLICATE KEY UPDATE AllowanceID = VALUES(AllowanceID);
     UPDATE HR_tblAllowance a
        SET a.AllowanceName1 = IFNULL(AllowanceName1, ''), a.AllowanceName2 = IFNULL(AllowanceName2, ''), a.Remark = IFNULL(Remark, ''),
