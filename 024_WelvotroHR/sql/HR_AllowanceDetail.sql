@@ -34,7 +34,7 @@ CREATE TABLE HR_tblAllowanceGift (
 CREATE TABLE HR_tblAllowanceShift (
     AllowanceID VARCHAR(20)   NOT NULL,
     ShiftID     VARCHAR(20)   NOT NULL,
-    iWorkHour   TINYINT       NOT NULL DEFAULT 0,
+    iWorkHour   TINYINT UNSIGNED NOT NULL DEFAULT 0,
     iDayMax     DECIMAL(18,2) NOT NULL DEFAULT 0,
     PRIMARY KEY (AllowanceID, ShiftID)
 );
@@ -46,7 +46,7 @@ CREATE TABLE HR_tblAllowanceValue (
     CalcValue   DECIMAL(18,2) NOT NULL DEFAULT 0,
     WorkValue   DECIMAL(18,2) NOT NULL DEFAULT 0,
     Amount      DECIMAL(18,2) NOT NULL DEFAULT 0,
-    iFormula    TINYINT       NOT NULL DEFAULT 1,
+    iFormula    TINYINT UNSIGNED NOT NULL DEFAULT 1,
     Remark      VARCHAR(250)  NOT NULL DEFAULT '',
     KEY (AllowanceID)
 );
@@ -57,7 +57,7 @@ CREATE TABLE HR_tblEmpSalaryA (
     RefRowID     VARCHAR(20)   NOT NULL,
     AllowanceID  VARCHAR(20)   NOT NULL,
     AllowanceAmt DECIMAL(18,2) NOT NULL DEFAULT 0,
-    iShiftTime   TINYINT       NOT NULL DEFAULT 0,
+    iShiftTime   TINYINT UNSIGNED NOT NULL DEFAULT 0,
     Remark       VARCHAR(250)  NOT NULL DEFAULT '',
     CreatorID    VARCHAR(20)   NOT NULL DEFAULT '',
     CreatedDate  DATETIME      NOT NULL DEFAULT CURRENT_TIMESTAMP,

@@ -1,7 +1,7 @@
 -- The employee's detail tabs (HR_frmEmpList, HR_clsEmp<Name>): each row by RowID under the employee's EmpRowID; _Get lists the
 -- employee's rows with the names the tabs show, _Save adds (a new RowID when blank) or changes, _Del removes one row.
 
--- labour contracts, each from Date1 (to Date2); iContractDue months
+-- labour contracts, each from Date1 (to Date2); iContractDue days
 CREATE TABLE HR_tblEmpContract (
     RowID         VARCHAR(20)   NOT NULL PRIMARY KEY,
     EmpRowID      VARCHAR(20)   NOT NULL,

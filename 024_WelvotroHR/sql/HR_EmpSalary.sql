@@ -27,7 +27,7 @@ CREATE TABLE HR_tblEmpSalary (
     IsTrial      BOOLEAN       NOT NULL DEFAULT FALSE,
     PITID        VARCHAR(10)   NOT NULL DEFAULT '',
     Remark       VARCHAR(200)  NOT NULL DEFAULT '',
-    iApp         TINYINT       NOT NULL DEFAULT 0,
+    iApp         TINYINT UNSIGNED NOT NULL DEFAULT 0,
     CreatorID    VARCHAR(20)   NOT NULL DEFAULT '',
     CreatedDate  DATETIME      NOT NULL DEFAULT CURRENT_TIMESTAMP,
     KEY (EmpRowID, Date1)

@@ -163,14 +163,14 @@ BEGIN
     CALL HR_spReport_Out(OutputName, 'HR_tmpEmpFamily2', IsReturn);
 END //
 
--- The salary record in force on Date2 of each employee of HR_tmpOut at work, into HR_tmpEmpOut; its next raise is iDueDay months after Date1.
+-- The salary record in force on Date2 of each employee of HR_tmpOut at work, into HR_tmpEmpOut; its next raise is iDueDay days after Date1.
 CREATE PROCEDURE HR_spReport_Salary(IN Date2 DATE)
 BEGIN
     DROP TEMPORARY TABLE IF EXISTS HR_tmpEmpOut;
     CREATE TEMPORARY TABLE HR_tmpEmpOut AS
     SELECT o.EmpID, o.EmpName, o.BranchID, o.DepartID, o.DepartName, o.JobTitleID, o.JobTitleName1, o.EnterDate, t.SalaryID,
            t.DocumentID, t.Date1, t.SalaryInsur, t.SalaryBasic, t.SalaryBonus, t.IsSI, t.IsHI, t.IsJL, t.IsTrial,
-           IF(t.iDueDay > 0, DATE_ADD(t.Date1, INTERVAL t.iDueDay MONTH), NULL) AS DueDate, t.Remark
+           IF(t.iDueDay > 0, DATE_ADD(t.Date1, INTERVAL t.iDueDay DAY), NULL) AS DueDate, t.Remark
       FROM HR_tmpOut o
       JOIN HR_tblEmpSalary t ON t.RowID = (SELECT t2.RowID FROM HR_tblEmpSalary t2 WHERE t2.EmpRowID = o.EmpRowID AND t2.Date1 <= Date2
                                            ORDER BY t2.Date1 DESC LIMIT 1)
@@ -226,7 +226,7 @@ BEGIN
     CALL HR_spReport_Out(OutputName, 'HR_tmpEmpTrial1', IsReturn);
 END //
 
--- HR44: on trial, the trial (the record's iDueDay months) ending within iDueDay days after Date2.
+-- HR44: on trial, the trial (the record's iDueDay days) ending within iDueDay days after Date2.
 CREATE PROCEDURE HR_rptEmpTrialDue(IN SessionID VARCHAR(20), IN Date2 DATE, IN DepartID VARCHAR(50), IN JobTitleID VARCHAR(50),
     IN iDueDay INT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN UserID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN

@@ -1,0 +1,172 @@
+Imports DevExpress.XtraGrid.Views.Grid
+Imports Welvotro.HR
+
+' HR's screens from the menu: the employee list (HRE) with a tab's editor, the allowances (HRA, HRG) with their settings dialogs,
+' and the reports on the tabs' rows. The employee and his rows are put in as rows; the screens save the rest.
+<Collection("Program")>
+Public Class HRTests
+    Private Const Emp = "THR1"
+
+    Private Shared Sub Exec(sql As String)
+        With JS_SVR
+            .SqlCmdType = CommandType.Text
+            .SqlText = sql
+            .SqlParaClear()
+            .ExecNonTrans()
+        End With
+    End Sub
+
+    Private Shared Function Rows(sql As String) As DataTable
+        With JS_SVR
+            .SqlCmdType = CommandType.Text
+            .SqlText = sql
+            .SqlParaClear()
+            Return .ReturnDataTable()
+        End With
+    End Function
+
+    ' The employee at work in CN01 since 2020, with no rows on his tabs.
+    Private Shared Sub Employee()
+        For Each t In {"EmpList", "EmpJob", "EmpContract", "EmpSalary", "EmpBank", "EmpBonus", "EmpPunish"}
+            Exec("DELETE FROM HR_tbl" & t & " WHERE EmpRowID = '" & Emp & "'")
+        Next
+        Exec("INSERT INTO HR_tblEmpList (EmpRowID, EmpID, EmpName, EnterDate, SexID) VALUES ('" & Emp & "', '" & Emp & "', 'Nhân viên HR', '2020-01-01', 'NAM')")
+        Exec("INSERT INTO HR_tblEmpJob (RowID, EmpRowID, BranchID, Date1) VALUES ('" & Emp & "', '" & Emp & "', 'CN01', '2020-01-01')")
+    End Sub
+
+    Private Shared Sub OnDialog(Of T As Form)(work As Action(Of T), open As Action)
+        Dim failed As Exception = Nothing
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   Dim f = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible)
+                                   If f Is Nothing Then Return
+                                   timer.Stop()
+                                   Try
+                                       work(f)
+                                   Catch ex As Exception
+                                       failed = ex
+                                   End Try
+                                   If f.Visible AndAlso f.Modal AndAlso f.DialogResult = DialogResult.None Then f.DialogResult = DialogResult.Cancel
+                               End Sub
+        timer.Start()
+        open()
+        timer.Dispose()
+        If failed IsNot Nothing Then Throw failed
+    End Sub
+
+    Private Shared Sub DoubleClick(view As GridView)
+        GetType(DevExpress.XtraGrid.Views.Base.BaseView).GetMethod("OnDoubleClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).
+            Invoke(view, {EventArgs.Empty})
+    End Sub
+
+    Private Shared Function RowOf(view As GridView, field As String, value As String) As Integer
+        Return Enumerable.Range(0, view.RowCount).Single(Function(i) CStr(view.GetRowCellValue(i, field)) = value)
+    End Function
+
+    <Fact>
+    Public Sub EmpList_ContractTab_SavesThroughItsEditorAndShowsOnTheTab()
+        Employee()
+        Dim screen = Session.Open("HRE")
+        Dim list = Session.Find(Of GridView)(screen, "dgvList")
+        list.FocusedRowHandle = RowOf(list, "EmpID", Emp)
+        Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabDetail")
+        tabs.SelectedTabPage = Session.Find(Of DevExpress.XtraTab.XtraTabPage)(screen, "pageContract")
+        Application.DoEvents()
+        Dim contracts = Session.Find(Of GridView)(screen, "dgvContract")
+        Assert.Equal(0, contracts.RowCount)
+        OnDialog(Of HR_frmEmpContract)(Sub(f)
+                                           Session.Press(f, "btnAdd")
+                                           Session.Enter(f, "txtDocumentID", "HD-THR1")
+                                           Session.Enter(f, "cldDate1", #2026-01-01#)
+                                           Session.Enter(f, "nudiContractDue", 365D)
+                                           Session.Press(f, "btnSave")
+                                       End Sub, Sub() DoubleClick(contracts))
+        ' A term of 365 days makes the contract one of up to 12 months, ending 365 days after its start.
+        Dim saved = Rows("SELECT ContractID, Date2 FROM HR_tblEmpContract WHERE EmpRowID = '" & Emp & "'")
+        Assert.Equal(1, saved.Rows.Count)
+        Assert.Equal("Y3", CStr(saved.Rows(0)("ContractID")))
+        Assert.Equal(#2027-01-01#, CDate(saved.Rows(0)("Date2")))
+        Assert.Equal("HD-THR1", CStr(contracts.GetRowCellValue(0, "DocumentID")))
+    End Sub
+
+    <Fact>
+    Public Sub Allowance_SavesAndItsApplyKindIsKeptOnReopen()
+        Exec("DELETE FROM HR_tblAllowance WHERE AllowanceID = 'THRA'") : Exec("DELETE FROM HR_tblAllowanceApply WHERE AllowanceID = 'THRA'")
+        Dim screen = Session.Open("HRA")
+        Session.Press(screen, "btnAdd")
+        For Each box In {({"txtAllowanceID", "THRA"}), ({"txtAllowanceName1", "Phụ cấp thử HR"}), ({"cmbBranchID", "CN01"}), ({"cmbCalcID", "C01"}),
+                         ({"cmbValueID", "V01"}), ({"cmbWorkID", "W01"}), ({"cmbPrintID", "P01"}), ({"txtRemark", "Thử"})}
+            Session.Enter(screen, box(0), box(1))
+        Next
+        Session.Press(screen, "btnSave")
+        Assert.Equal("HRA", CStr(Rows("SELECT MenuID FROM HR_tblAllowance WHERE AllowanceID = 'THRA'").Rows(0)(0)))
+
+        screen = Session.Open("HRA")
+        Dim list = Session.Find(Of GridView)(screen, "dgvList")
+        list.FocusedRowHandle = RowOf(list, "AllowanceID", "THRA")
+        Application.DoEvents()
+        ' A kind that names no one (all employees) is kept by Edit, then Select.
+        OnDialog(Of HR_frmAllowanceApply)(Sub(f)
+                                              Dim kinds = Session.Find(Of GridView)(f, "dgvList")
+                                              kinds.FocusedRowHandle = RowOf(kinds, "ApplyID", "A09")
+                                              Application.DoEvents()
+                                              Session.Press(f, "btnEdit")
+                                              Session.Press(f, "btnSelect")
+                                          End Sub, Sub() Session.Press(screen, "btnApply"))
+        Assert.Equal(1, Rows("SELECT * FROM HR_tblAllowanceApply WHERE AllowanceID = 'THRA' AND ApplyID = 'A09'").Rows.Count)
+        OnDialog(Of HR_frmAllowanceApply)(Sub(f)
+                                              Dim kinds = Session.Find(Of GridView)(f, "dgvList")
+                                              Assert.True(CBool(kinds.GetRowCellValue(RowOf(kinds, "ApplyID", "A09"), "Selected")))
+                                              Assert.False(CBool(kinds.GetRowCellValue(RowOf(kinds, "ApplyID", "A01"), "Selected")))
+                                          End Sub, Sub() Session.Press(screen, "btnApply"))
+    End Sub
+
+    ' HRG lists only the allowances added under it, and of its gifts one is the default.
+    <Fact>
+    Public Sub Gifts_ListOnlyTheirOwnAllowancesAndKeepOneDefault()
+        Exec("DELETE FROM HR_tblAllowance WHERE AllowanceID IN ('THRA', 'THRG')") : Exec("DELETE FROM HR_tblAllowanceGift WHERE AllowanceID = 'THRG'")
+        Exec("INSERT INTO HR_tblAllowance (AllowanceID, AllowanceName1, BranchID, CalcID, MenuID) VALUES ('THRA', 'Phụ cấp', 'CN01', 'C01', 'HRA'), ('THRG', 'Quà Tết', 'CN01', 'C99', 'HRG')")
+        Dim screen = Session.Open("HRG")
+        Dim list = Session.Find(Of GridView)(screen, "dgvList")
+        Assert.Equal(0, Enumerable.Range(0, list.RowCount).Count(Function(i) CStr(list.GetRowCellValue(i, "AllowanceID")) = "THRA"))
+        list.FocusedRowHandle = RowOf(list, "AllowanceID", "THRG")
+        Application.DoEvents()
+        ' Edit gives the first line; the grid's new line gives the second.
+        OnDialog(Of HR_frmAllowanceGift)(Sub(f)
+                                             Session.Press(f, "btnEdit")
+                                             f.Gift.ListAdd()
+                                             For Each r As DataRow In f.Gift.ListData.Rows
+                                                 r("GiftName") = If(r Is f.Gift.ListData.Rows(0), "Gạo", "Dầu ăn") : r("GiftUM") = "Túi" : r("GiftPrice") = 100000D
+                                             Next
+                                             Session.Press(f, "btnSave")
+                                         End Sub, Sub() Session.Press(screen, "btnGift"))
+        Dim gifts = Rows("SELECT GiftName, IsDefault FROM HR_tblAllowanceGift WHERE AllowanceID = 'THRG' ORDER BY RowID")
+        Assert.Equal(2, gifts.Rows.Count)
+        Assert.Equal({True, False}, gifts.Rows.Cast(Of DataRow).Select(Function(r) CBool(r("IsDefault"))).ToArray())
+    End Sub
+
+    ' HR45 lists the contracts in force that end within the days asked (7) after the report's date; HR47 the raises of the period.
+    <Fact>
+    Public Sub Reports_ContractsDueAndSalaryRaisesComeFromTheTabsRows()
+        Employee()
+        Dim screen = Session.Open("HR45")
+        Dim d2 = Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date2
+        Exec("INSERT INTO HR_tblEmpContract (RowID, EmpRowID, ContractID, Date1, Date2) VALUES ('THR1A', '" & Emp & "', 'Y3', '2020-01-01', '2020-12-31'), " &
+             "('THR1B', '" & Emp & "', 'Y3', '" & d2.AddDays(-300).ToString("yyyy-MM-dd") & "', '" & d2.AddDays(5).ToString("yyyy-MM-dd") & "')")
+        Session.Press(screen, "btnGrid")
+        Dim view = Session.Find(Of GridView)(screen, "dgvView")
+        Assert.Equal(5, CInt(view.GetRowCellValue(RowOf(view, "EmpID", Emp), "iDueDay")))
+        Exec("UPDATE HR_tblEmpContract SET Date2 = '" & d2.AddDays(30).ToString("yyyy-MM-dd") & "' WHERE RowID = 'THR1B'")
+        Session.Press(screen, "btnGrid")
+        Assert.Equal(0, Enumerable.Range(0, view.RowCount).Count(Function(i) CStr(view.GetRowCellValue(i, "EmpID")) = Emp))
+
+        Exec("INSERT INTO HR_tblEmpSalary (RowID, EmpRowID, Date1, SalaryBasic) VALUES ('THR1A', '" & Emp & "', '2020-01-01', 5000000), " &
+             "('THR1B', '" & Emp & "', '" & d2.AddDays(-1).ToString("yyyy-MM-dd") & "', 6500000)")
+        screen = Session.Open("HR47")
+        Session.Press(screen, "btnGrid")
+        view = Session.Find(Of GridView)(screen, "dgvView")
+        Dim row = RowOf(view, "EmpID", Emp)
+        Assert.Equal(5000000D, CDec(view.GetRowCellValue(row, "SalaryBasicOld")))
+        Assert.Equal(1500000D, CDec(view.GetRowCellValue(row, "SalaryBasicInc")))
+    End Sub
+End Class
