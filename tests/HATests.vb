@@ -66,7 +66,7 @@ Public Class HATests
         If failed IsNot Nothing Then Throw failed
     End Sub
 
-    Private Shared Function Workbook(sheet As String, header As String(), values As String()) As String
+    Friend Shared Function Workbook(sheet As String, header As String(), values As String()) As String
         Dim file = IO.Path.Combine(IO.Path.GetTempPath(), sheet & ".xlsx")
         Dim row = Function(r As String()) "<row>" & String.Concat(r.Select(Function(v) "<c t=""inlineStr""><is><t>" & Security.SecurityElement.Escape(v) & "</t></is></c>")) & "</row>"
         Dim ns = "http://schemas.openxmlformats.org/", rels = " xmlns=""" & ns & "package/2006/relationships""><Relationship Id=""rId1"" Type=""" & ns & "officeDocument/2006/relationships/"
@@ -86,7 +86,7 @@ Public Class HATests
     End Function
 
     ''' <summary>Picks the workbook in the import dialog that open shows, reads it, ticks its sheet and saves, as the user does.</summary>
-    Private Shared Sub Import(file As String, open As Action)
+    Friend Shared Sub Import(file As String, open As Action)
         OnDialog(Of AP_ImportExcel)(Sub(f)
                                         Session.Find(Of Control)(f, "txtFile").Text = file
                                         Session.Find(Of JS_ActionBar)(f, "JS_ActionBar1").SaveEnable = True

@@ -89,6 +89,26 @@ Public Class HRTests
         Assert.Equal("HD-THR1", CStr(contracts.GetRowCellValue(0, "DocumentID")))
     End Sub
 
+    ' HRE's bank import (Nhập ngân hàng) adds the sheet's account to the employee its EmpID names, shown on the bank tab.
+    <Fact>
+    Public Sub EmpList_BankImport_AddsTheSheetsAccountToItsEmployee()
+        Employee()
+        Dim screen = Session.Open("HRE")
+        Dim list = Session.Find(Of GridView)(screen, "dgvList")
+        list.FocusedRowHandle = RowOf(list, "EmpID", Emp)
+        Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabDetail").SelectedTabPage = Session.Find(Of DevExpress.XtraTab.XtraTabPage)(screen, "pageBank")
+        Application.DoEvents()
+        Dim group = Session.Find(Of DevExpress.XtraEditors.GroupControl)(screen, "grbList")
+        group.PerformCustomButtonClick(group.CustomHeaderButtons(0))
+        HATests.Import(HATests.Workbook("HR_tmpEmpBank", {"EmpID", "BankObjID", "AcctNo", "Owner", "Date1"}, {Emp, "VCB", "0071000123", "Nhân viên HR", "2026-01-01"}),
+                       Sub() Session.Press(screen, "btnBank"))
+        Dim saved = Rows("SELECT AcctNo, Date1, CreatorID FROM HR_tblEmpBank WHERE EmpRowID = '" & Emp & "'")
+        Assert.Equal(1, saved.Rows.Count)
+        Assert.Equal("0071000123", CStr(saved.Rows(0)("AcctNo")))
+        Assert.Equal(#2026-01-01#, CDate(saved.Rows(0)("Date1")))
+        Assert.Equal("0071000123", CStr(Session.Find(Of GridView)(screen, "dgvBank").GetRowCellValue(0, "AcctNo")))
+    End Sub
+
     <Fact>
     Public Sub Allowance_SavesAndItsApplyKindIsKeptOnReopen()
         Exec("DELETE FROM HR_tblAllowance WHERE AllowanceID = 'THRA'") : Exec("DELETE FROM HR_tblAllowanceApply WHERE AllowanceID = 'THRA'")
