@@ -5,6 +5,7 @@ Imports Welvotro.HR
 ' and the reports on the tabs' rows. The employee and his rows are put in as rows; the screens save the rest.
 <Collection("Program")>
 Public Class HRTests
+    Implements IDisposable
     Private Const Emp = "THR1"
 
     Private Shared Sub Exec(sql As String)
@@ -25,11 +26,19 @@ Public Class HRTests
         End With
     End Function
 
-    ' The employee at work in CN01 since 2020, with no rows on his tabs.
-    Private Shared Sub Employee()
-        For Each t In {"EmpList", "EmpJob", "EmpContract", "EmpSalary", "EmpBank", "EmpBonus", "EmpPunish"}
+    ' Each test leaves no employee or allowance of its own behind, for the other parts' tests count the branch's.
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each t In {"EmpList", "EmpJob", "EmpContract", "EmpSalary", "EmpBank"}
             Exec("DELETE FROM HR_tbl" & t & " WHERE EmpRowID = '" & Emp & "'")
         Next
+        For Each t In {"Allowance", "AllowanceApply", "AllowanceGift"}
+            Exec("DELETE FROM HR_tbl" & t & " WHERE AllowanceID IN ('THRA', 'THRG')")
+        Next
+    End Sub
+
+    ' The employee at work in CN01 since 2020, with no rows on his tabs.
+    Private Sub Employee()
+        Dispose()
         Exec("INSERT INTO HR_tblEmpList (EmpRowID, EmpID, EmpName, EnterDate, SexID) VALUES ('" & Emp & "', '" & Emp & "', 'Nhân viên HR', '2020-01-01', 'NAM')")
         Exec("INSERT INTO HR_tblEmpJob (RowID, EmpRowID, BranchID, Date1) VALUES ('" & Emp & "', '" & Emp & "', 'CN01', '2020-01-01')")
     End Sub
@@ -111,7 +120,7 @@ Public Class HRTests
 
     <Fact>
     Public Sub Allowance_SavesAndItsApplyKindIsKeptOnReopen()
-        Exec("DELETE FROM HR_tblAllowance WHERE AllowanceID = 'THRA'") : Exec("DELETE FROM HR_tblAllowanceApply WHERE AllowanceID = 'THRA'")
+        Dispose()
         Dim screen = Session.Open("HRA")
         Session.Press(screen, "btnAdd")
         For Each box In {({"txtAllowanceID", "THRA"}), ({"txtAllowanceName1", "Phụ cấp thử HR"}), ({"cmbBranchID", "CN01"}), ({"cmbCalcID", "C01"}),
@@ -144,7 +153,7 @@ Public Class HRTests
     ' HRG lists only the allowances added under it, and of its gifts one is the default.
     <Fact>
     Public Sub Gifts_ListOnlyTheirOwnAllowancesAndKeepOneDefault()
-        Exec("DELETE FROM HR_tblAllowance WHERE AllowanceID IN ('THRA', 'THRG')") : Exec("DELETE FROM HR_tblAllowanceGift WHERE AllowanceID = 'THRG'")
+        Dispose()
         Exec("INSERT INTO HR_tblAllowance (AllowanceID, AllowanceName1, BranchID, CalcID, MenuID) VALUES ('THRA', 'Phụ cấp', 'CN01', 'C01', 'HRA'), ('THRG', 'Quà Tết', 'CN01', 'C99', 'HRG')")
         Dim screen = Session.Open("HRG")
         Dim list = Session.Find(Of GridView)(screen, "dgvList")
