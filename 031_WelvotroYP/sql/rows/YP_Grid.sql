@@ -1,0 +1,15 @@
+-- Start-up rows: the grid layouts (AP_tblGridList, AP_tblGridColu) of YP's screens by GridID (YPR: the wage rate sheets,
+-- YPRD: a sheet's lines).
+INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly) VALUES
+('YPR', N'Hệ số tính lương', 1), ('YPRD', N'Chi tiết hệ số tính lương', 0);
+
+INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex, IsVisible, IsSum, IsAllowEdit) VALUES
+('YPR', 'DepartID', 'DepartID', N'Bộ phận', 90, 4, 0, '', 1, 1, 0, 0), ('YPR', 'DepartName', 'DepartName', N'Tên bộ phận', 200, 4, 0, '', 2, 1, 0, 0),
+('YPR', 'ApplyDate', 'ApplyDate', N'Ngày áp dụng', 90, 3, 0, '', 3, 1, 0, 0), ('YPR', 'Memo1', 'Memo1', N'Diễn giải', 250, 4, 0, '', 4, 1, 0, 0),
+('YPR', 'CreatorID', 'CreatorID', N'Người tạo', 80, 4, 0, '', 5, 1, 0, 0), ('YPR', 'MRowID', 'MRowID', 'MRowID', 80, 4, 0, '', 6, 0, 0, 0),
+('YPRD', 'ModelID', 'ModelID', N'Kiểu máy', 90, 4, 10, '', 1, 1, 0, 1), ('YPRD', 'ModelName1', 'ModelName1', N'Tên kiểu máy', 150, 4, 0, '', 2, 1, 0, 0),
+('YPRD', 'ProdLineID', 'ProdLineID', N'Dây chuyền', 90, 4, 10, '', 3, 1, 0, 1), ('YPRD', 'ProdLineName1', 'ProdLineName1', N'Tên dây chuyền', 150, 4, 0, '', 4, 1, 0, 0),
+('YPRD', 'MachineID', 'MachineID', N'Máy', 90, 4, 10, '', 5, 1, 0, 1), ('YPRD', 'MachineName1', 'MachineName1', N'Tên máy', 150, 4, 0, '', 6, 1, 0, 0),
+('YPRD', 'KindID', 'KindID', N'Loại công', 90, 4, 6, '', 7, 1, 0, 1), ('YPRD', 'MacEmp', 'MacEmp', N'Số người/máy', 70, 1, 1, 'N0', 8, 1, 0, 1),
+('YPRD', 'EmpID', 'EmpID', N'Mã NV', 90, 4, 10, '', 9, 1, 0, 1), ('YPRD', 'EmpName', 'EmpName', N'Họ tên', 180, 4, 0, '', 10, 1, 0, 0),
+('YPRD', 'EmpRate', 'EmpRate', N'Hệ số', 80, 2, 1, 'N4', 11, 1, 0, 1);
