@@ -13,3 +13,12 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('YPRD', 'KindID', 'KindID', N'Loại công', 90, 4, 6, '', 7, 1, 0, 1), ('YPRD', 'MacEmp', 'MacEmp', N'Số người/máy', 70, 1, 1, 'N0', 8, 1, 0, 1),
 ('YPRD', 'EmpID', 'EmpID', N'Mã NV', 90, 4, 10, '', 9, 1, 0, 1), ('YPRD', 'EmpName', 'EmpName', N'Họ tên', 180, 4, 0, '', 10, 1, 0, 0),
 ('YPRD', 'EmpRate', 'EmpRate', N'Hệ số', 80, 2, 1, 'N4', 11, 1, 0, 1);
+
+-- YPC: the production capacity (banded).
+INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly) VALUES ('YPC', N'Năng lực sản xuất', 0);
+INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex, IsVisible, IsSum, IsAllowEdit) VALUES
+('YPC', 'CodeID', 'CodeID', N'Loại máy', 80, 4, 0, '', 1, 1, 0, 0), ('YPC', 'CodeName', 'CodeName', N'Tên loại máy', 180, 4, 0, '', 2, 1, 0, 0),
+('YPC', 'DepartID', 'DepartID', N'Bộ phận', 90, 4, 10, '', 3, 1, 0, 1), ('YPC', 'Pattern', 'Pattern', N'Mẫu', 100, 4, 0, '', 4, 1, 0, 1),
+('YPC', 'UMID1', 'UMID1', N'ĐVT 1', 70, 4, 6, '', 5, 1, 0, 1), ('YPC', 'DailyQty1', 'DailyQty1', N'SL/ngày (1)', 90, 2, 1, 'N2', 6, 1, 1, 1),
+('YPC', 'UMID2', 'UMID2', N'ĐVT 2', 70, 4, 6, '', 7, 1, 0, 1), ('YPC', 'DailyQty2', 'DailyQty2', N'SL/ngày (2)', 90, 2, 1, 'N2', 8, 1, 1, 1),
+('YPC', 'WorkDay', 'WorkDay', N'Ngày làm việc', 80, 2, 1, 'N1', 9, 1, 0, 1), ('YPC', 'WorkEmp', 'WorkEmp', N'Số công nhân', 80, 2, 1, 'N1', 10, 1, 1, 1);

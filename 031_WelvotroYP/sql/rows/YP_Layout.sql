@@ -1,0 +1,62 @@
+-- Start-up rows: the grid layouts of YP's entry screens (AP_tblGridList, AP_tblGridColu), written through a helper that
+-- is dropped again: each column 'Name' or 'Name:Editor' (6 combo, 10 search, 1 number, 5 check, 3 date) or
+-- 'Name:Editor:Type' (1 integer, 2 decimal, 3 date, 4 text); editable columns are those with an editor.
+-- GridIDs: the daily reports by menu code (YP?W) with their workers (YPW?E), the wage price sheets (YPP, YPPI items,
+-- YPPE workers), the other work sheets (YPO list, YPOD/YPLD/YPGD lines, YPGE workers), the delivery orders (YPVR),
+-- the shift schedule (YPI, YPB, YPA), the wage calculation (YPX9).
+DELIMITER //
+CREATE PROCEDURE YP_spRowsGrid(IN GridID VARCHAR(50), IN GridName VARCHAR(200), IN IsReadOnly BOOLEAN, IN Cols TEXT)
+BEGIN
+    DECLARE i INT DEFAULT 1;
+    DECLARE n INT DEFAULT 1 + LENGTH(Cols) - LENGTH(REPLACE(Cols, ',', ''));
+    DECLARE tok, nm VARCHAR(100);
+    DECLARE ed, ty INT;
+    INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly) VALUES (GridID, GridName, IsReadOnly);
+    WHILE i <= n DO
+        SET tok = TRIM(SUBSTRING_INDEX(SUBSTRING_INDEX(Cols, ',', i), ',', -1));
+        SET nm = SUBSTRING_INDEX(tok, ':', 1);
+        SET ed = IF(LOCATE(':', tok) > 0, CAST(SUBSTRING_INDEX(SUBSTRING_INDEX(tok, ':', 2), ':', -1) AS INT), 0);
+        SET ty = IF(LENGTH(tok) - LENGTH(REPLACE(tok, ':', '')) = 2, CAST(SUBSTRING_INDEX(tok, ':', -1) AS INT),
+                 CASE ed WHEN 1 THEN 2 WHEN 3 THEN 3 WHEN 5 THEN 1 ELSE 4 END);
+        INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex, IsVisible, IsSum, IsAllowEdit)
+        VALUES (GridID, nm, nm, nm, IF(ty = 4, 110, 80), ty, ed, IF(ty = 2, 'N2', ''), i, IF(nm IN ('RowID', 'MRowID', 'EmpRowID'), 0, 1),
+                IF(ty = 2, 1, 0), IF(ed IN (0, 5), 0, 1));
+        SET i = i + 1;
+    END WHILE;
+END //
+DELIMITER ;
+
+-- The daily reports of the lines with a worker grid: machine lines, and the workers of the report.
+CALL YP_spRowsGrid('YPYW', N'Báo cáo sản xuất: Sợi', 0, 'MachineID,MachineName1,ItemID,ItemName1,StepID:10,StepName1,UMID1,UMID2,DenierStd:1,DenierWrk:1,QtyUM1MF:0:2,QtyUM2MF:0:2,QtyUM1IV:1,QtyUM2IV:1,AdjQty1:1,AdjQty2:1,SalaQty1:0:2,SalaQty2:0:2,SpeedMac:1,SpeedRoll:1,HourRun:1,HourStop:1,YarnThrd:1,AdjNote:4,Remark:4,RowID,MRowID');
+CALL YP_spRowsGrid('YPCW', N'Báo cáo sản xuất: Tráng ghép', 0, 'MachineID,MachineName1,ItemID,ItemName1,StepID:10,StepName1,UMID1,UMID2,QtyUM1MF:0:2,QtyUM2MF:0:2,QtyUM1IV:1,QtyUM2IV:1,AdjQty1:1,AdjQty2:1,SalaQty1:0:2,SalaQty2:0:2,HourRun:1,HourStop:1,AdjNote:4,Remark:4,RowID,MRowID');
+CALL YP_spRowsGrid('YPFW', N'Báo cáo sản xuất: In flexo', 0, 'MachineID,MachineName1,ItemID,ItemName1,StepID:10,StepName1,UMID1,UMID2,QtyUM1MF:0:2,QtyUM2MF:0:2,QtyUM1IV:1,QtyUM2IV:1,AdjQty1:1,AdjQty2:1,SalaQty1:0:2,SalaQty2:0:2,HourRun:1,HourStop:1,AdjNote:4,Remark:4,RowID,MRowID');
+CALL YP_spRowsGrid('YPMW', N'Báo cáo sản xuất: In màng', 0, 'MachineID,MachineName1,ItemID,ItemName1,StepID:10,StepName1,UMID1,UMID2,QtyUM1MF:0:2,QtyUM2MF:0:2,QtyUM1IV:1,QtyUM2IV:1,AdjQty1:1,AdjQty2:1,SalaQty1:0:2,SalaQty2:0:2,HourRun:1,HourStop:1,AdjNote:4,Remark:4,RowID,MRowID');
+CALL YP_spRowsGrid('YPRW', N'Báo cáo sản xuất: Tạo hạt', 0, 'MachineID,MachineName1,ItemID,ItemName1,StepID:10,StepName1,UMID1,UMID2,QtyUM1MF:0:2,QtyUM2MF:0:2,QtyUM1IV:1,QtyUM2IV:1,AdjQty1:1,AdjQty2:1,SalaQty1:0:2,SalaQty2:0:2,HourRun:1,HourStop:1,AdjNote:4,Remark:4,RowID,MRowID');
+CALL YP_spRowsGrid('YPWYE', N'Công nhân: Sợi', 0, 'ProdLineID:10,ProdLineName1,MachineID,EmpID:10,EmpName,KindID:6,StepID,SalaHour:1,EmpRowID,RowID,MRowID');
+CALL YP_spRowsGrid('YPWCE', N'Công nhân: Tráng ghép', 0, 'ProdLineID:10,ProdLineName1,MachineID,EmpID:10,EmpName,KindID:6,StepID,SalaHour:1,EmpRowID,RowID,MRowID');
+CALL YP_spRowsGrid('YPWFE', N'Công nhân: In flexo', 0, 'ProdLineID:10,ProdLineName1,MachineID,EmpID:10,EmpName,KindID:6,StepID,SalaHour:1,EmpRowID,RowID,MRowID');
+CALL YP_spRowsGrid('YPWME', N'Công nhân: In màng', 0, 'ProdLineID:10,ProdLineName1,MachineID,EmpID:10,EmpName,KindID:6,StepID,SalaHour:1,EmpRowID,RowID,MRowID');
+CALL YP_spRowsGrid('YPWRE', N'Công nhân: Tạo hạt', 0, 'ProdLineID:10,ProdLineName1,MachineID,EmpID:10,EmpName,KindID:6,StepID,SalaHour:1,EmpRowID,RowID,MRowID');
+-- The daily reports with up to four workers on each line.
+CALL YP_spRowsGrid('YPWW', N'Báo cáo sản xuất: Dệt', 0, 'MachineID,MachineName1,ItemID,ItemName1,UMID1,UMID2,QtyUM1IV:1,QtyUM2IV:1,AdjQty1:1,AdjQty2:1,SalaQty1:0:2,SalaQty2:0:2,Emp1ID:10,Emp1Name,Kind1ID:6,Step1ID:10,Emp2ID:10,Emp2Name,Kind2ID:6,Step2ID:10,Emp3ID:10,Emp3Name,Kind3ID:6,Step3ID:10,Emp4ID:10,Emp4Name,Kind4ID:6,Step4ID:10,Remark:4,RowID,MRowID');
+CALL YP_spRowsGrid('YPSW', N'Báo cáo sản xuất: Cắt', 0, 'MachineID,MachineName1,ItemID,ItemName1,UMID1,UMID2,QtyUM1IV:1,QtyUM2IV:1,AdjQty1:1,AdjQty2:1,SalaQty1:0:2,SalaQty2:0:2,Emp1ID:10,Emp1Name,Kind1ID:6,Step1ID:10,Emp2ID:10,Emp2Name,Kind2ID:6,Step2ID:10,Emp3ID:10,Emp3Name,Kind3ID:6,Step3ID:10,Emp4ID:10,Emp4Name,Kind4ID:6,Step4ID:10,Remark:4,RowID,MRowID');
+CALL YP_spRowsGrid('YPEW', N'Báo cáo sản xuất: Hoàn tất', 0, 'MachineID,MachineName1,ItemID,ItemName1,UMID1,UMID2,QtyUM1IV:1,QtyUM2IV:1,AdjQty1:1,AdjQty2:1,SalaQty1:0:2,SalaQty2:0:2,Emp1ID:10,Emp1Name,Kind1ID:6,Step1ID:10,Emp2ID:10,Emp2Name,Kind2ID:6,Step2ID:10,Emp3ID:10,Emp3Name,Kind3ID:6,Step3ID:10,Emp4ID:10,Emp4Name,Kind4ID:6,Step4ID:10,Remark:4,RowID,MRowID');
+CALL YP_spRowsGrid('YPPW', N'Báo cáo sản xuất: Đóng gói', 0, 'MachineID,MachineName1,ItemID,ItemName1,UMID1,UMID2,QtyUM1IV:1,QtyUM2IV:1,AdjQty1:1,AdjQty2:1,SalaQty1:0:2,SalaQty2:0:2,Emp1ID:10,Emp1Name,Kind1ID:6,Step1ID:10,Emp2ID:10,Emp2Name,Kind2ID:6,Step2ID:10,Emp3ID:10,Emp3Name,Kind3ID:6,Step3ID:10,Emp4ID:10,Emp4Name,Kind4ID:6,Step4ID:10,Remark:4,RowID,MRowID');
+-- The wage price sheets.
+CALL YP_spRowsGrid('YPP', N'Bảng giá lương', 1, 'DepartID,DepartName,ApplyDate:0:3,Memo1,CreatorID,MRowID');
+CALL YP_spRowsGrid('YPPI', N'Chi tiết bảng giá lương', 0, 'ModelID:10,ModelName1,ProdLineID:10,ProdLineName1,MachineID:10,MachineName1,KindID:6,SeriesID:10,SeriesName1,ItemID:10,ItemName1,StepID:10,StepName1,UMID:6,WagePrice:1,RowID');
+CALL YP_spRowsGrid('YPPE', N'Giá lương theo nhân viên', 0, 'EmpID:10,EmpName,WagePrice:1,EmpRowID,RowID');
+-- The other work sheets (one worker a line, twenty workers a line, one sheet of workers).
+CALL YP_spRowsGrid('YPO', N'Công sản phẩm khác', 1, 'WorkDate:0:3,DepartID,DepartName,Memo1,CreatorID,MRowID');
+CALL YP_spRowsGrid('YPOD', N'Chi tiết công sản phẩm khác', 0, 'ModelID:10,ModelName1,ProdLineID:10,ProdLineName1,MachineID:10,MachineName1,SeriesID:10,SeriesName1,ItemID:10,ItemName1,PrevProdID,StepID:10,StepName1,SalaUMID:6,SalaQty:1,Emp01ID:10,Emp01Name,T01:1,T02:1,T21:1,T24:1,L01:1,L04:1,RowID');
+CALL YP_spRowsGrid('YPLD', N'Chi tiết công sản phẩm khác (chung dòng)', 0, 'ModelID:10,ModelName1,ProdLineID:10,ProdLineName1,MachineID:10,MachineName1,SeriesID:10,SeriesName1,ItemID:10,ItemName1,PrevProdID,StepID:10,StepName1,SalaUMID:6,SalaQty:1,Emp01ID:10,Emp02ID:10,Emp03ID:10,Emp04ID:10,Emp05ID:10,Emp06ID:10,Emp07ID:10,Emp08ID:10,Emp09ID:10,Emp10ID:10,Emp11ID:10,Emp12ID:10,Emp13ID:10,Emp14ID:10,Emp15ID:10,Emp16ID:10,Emp17ID:10,Emp18ID:10,Emp19ID:10,Emp20ID:10,T01:1,T02:1,T21:1,T24:1,L01:1,L04:1,RowID');
+CALL YP_spRowsGrid('YPGD', N'Chi tiết công sản phẩm khác (chung phiếu)', 0, 'ModelID:10,ModelName1,ProdLineID:10,ProdLineName1,MachineID:10,MachineName1,SeriesID:10,SeriesName1,ItemID:10,ItemName1,StepID:10,StepName1,SalaUMID:6,SalaQty:1,RowID');
+CALL YP_spRowsGrid('YPGE', N'Công nhân công sản phẩm khác', 0, 'EmpID:10,EmpName,KindID:6,SalaHour:1,EmpRowID,RowID');
+-- The delivery orders, the shift schedule and the wage calculation's view.
+CALL YP_spRowsGrid('YPVR', N'Lệnh xuất hàng', 0, 'DevDate:3,DevTruckID:10,ItemID,ItemName1,QtyUM1:0:2,QtyUM2:0:2,Remark:4,RowID');
+CALL YP_spRowsGrid('YPI', N'Lịch sản xuất theo ca', 0, 'MachineID,MachineName1,ItemID,ItemName1,UMID1,QtyUM1:0:2,QtyUM2:0:2,Noted1:4,Noted2:4,RowID');
+CALL YP_spRowsGrid('YPB', N'Tồn lệnh sản xuất', 1, 'ItemID,ItemName1,QtyUM1:0:2,QtyUM2:0:2');
+CALL YP_spRowsGrid('YPA', N'Thêm lịch sản xuất', 0, 'MachineID,MachineName1,ItemID,ItemName1,QtyUM1:1,QtyUM2:1,RowID');
+CALL YP_spRowsGrid('YPX9', N'Tính lương', 1, 'EmpID,EmpName,SalaAmt:0:2');
+
+DROP PROCEDURE YP_spRowsGrid;
