@@ -12,7 +12,8 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('YPRD', 'MachineID', 'MachineID', N'Máy', 90, 4, 10, '', 5, 1, 0, 1), ('YPRD', 'MachineName1', 'MachineName1', N'Tên máy', 150, 4, 0, '', 6, 1, 0, 0),
 ('YPRD', 'KindID', 'KindID', N'Loại công', 90, 4, 6, '', 7, 1, 0, 1), ('YPRD', 'MacEmp', 'MacEmp', N'Số người/máy', 70, 1, 1, 'N0', 8, 1, 0, 1),
 ('YPRD', 'EmpID', 'EmpID', N'Mã NV', 90, 4, 10, '', 9, 1, 0, 1), ('YPRD', 'EmpName', 'EmpName', N'Họ tên', 180, 4, 0, '', 10, 1, 0, 0),
-('YPRD', 'EmpRate', 'EmpRate', N'Hệ số', 80, 2, 1, 'N4', 11, 1, 0, 1);
+('YPRD', 'EmpRate', 'EmpRate', N'Hệ số', 80, 2, 1, 'N4', 11, 1, 0, 1), ('YPRD', 'EmpRowID', 'EmpRowID', 'EmpRowID', 80, 4, 0, '', 12, 0, 0, 0),
+('YPRD', 'RowID', 'RowID', 'RowID', 80, 4, 0, '', 13, 0, 0, 0);
 
 -- YPC: the production capacity (banded).
 INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly) VALUES ('YPC', N'Năng lực sản xuất', 0);

@@ -1,0 +1,110 @@
+Imports DevExpress.XtraGrid.Views.Grid
+Imports Welvotro.YP
+
+' YP, the production lines' daily reports and wages: the settings per user, the wage rate sheets, the production capacity and
+' the yarn line's daily report, on a department, machine category, model, machine, line and worker put in as rows.
+<Collection("Program")>
+Public Class YPTests
+    Private Shared Sub Exec(sql As String)
+        With JS_SVR
+            .SqlCmdType = CommandType.Text
+            .SqlText = sql
+            .SqlParaClear()
+            .ExecNonTrans()
+        End With
+    End Sub
+
+    Private Shared Function Value(sql As String) As Object
+        With JS_SVR
+            .SqlCmdType = CommandType.Text
+            .SqlText = sql
+            .SqlParaClear()
+            Dim t = .ReturnDataTable()
+            Return If(t.Rows.Count = 0, Nothing, t.Rows(0)(0))
+        End With
+    End Function
+
+    ''' <summary>Department YPD1; capacity category YPCAT, model YPMOD, machine YPMAC1 of YPD1 on line YPL1; worker YPE1.</summary>
+    Private Shared Sub Plant()
+        Exec("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, IsDepartment) VALUES ('YPD1', 'Xưởng sợi thử', 1)")
+        Exec("INSERT IGNORE INTO EM_tblCategory (MacCateID, MacCateName1, IsCap) VALUES ('YPCAT', 'Máy kéo sợi thử', 1)")
+        Exec("INSERT IGNORE INTO EM_tblModel (ModelID, ModelName1, MacCateID) VALUES ('YPMOD', 'Kiểu máy sợi thử', 'YPCAT')")
+        Exec("INSERT IGNORE INTO EM_tblProdLine (ProdLineID, ProdLineName1) VALUES ('YPL1', 'Dây chuyền thử')")
+        Exec("INSERT IGNORE INTO EM_tblMachine (MachineID, MachineName1, ModelID, ProdLineID, DepartID) VALUES ('YPMAC1', 'Máy sợi 1', 'YPMOD', 'YPL1', 'YPD1')")
+        Exec("INSERT IGNORE INTO HR_tblEmpList (EmpRowID, EmpID, EmpName) VALUES ('YPER1', 'YPE1', 'Công nhân thử')")
+        Exec("INSERT IGNORE INTO CL_tblItemUM (UMID, UMName1) VALUES ('YKG', 'Kg thử')")
+        JS_dtDepart = Nothing : JS_dtUnit = Nothing
+    End Sub
+
+    Private Shared Sub Click(view As Object)
+        view.GetType().GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public,
+                                 Nothing, {GetType(EventArgs)}, Nothing)?.Invoke(view, {EventArgs.Empty})
+    End Sub
+
+    ' YPZS: the user's own settings are saved and read back; the lock date set for the user stays.
+    <Fact>
+    Public Sub Setup_SavesTheUsersSettings()
+        Exec("DELETE FROM YP_tblSetup WHERE UserID = 'ADMIN'")
+        Exec("INSERT INTO YP_tblSetup (UserID, LockedDate) VALUES ('ADMIN', '2001-02-03')")
+        Dim screen = Session.Open("YPZS")
+        Session.Press(screen, "btnEdit")
+        Session.Enter(screen, "txtDepartID", "YPD1;YPD2")
+        Session.Press(screen, "btnSave")
+        Dim setup As New YP_clsSetup With {.UserID = "ADMIN"}
+        setup.DataGet()
+        Assert.Equal("YPD1;YPD2", setup.DepartID)
+        Assert.Equal(#2/3/2001#, setup.LockedDate)
+        Exec("DELETE FROM YP_tblSetup WHERE UserID = 'ADMIN'")
+    End Sub
+
+    ' YPYR: a wage rate sheet with a worker's rate is saved with its line and listed on reopening; the grid's blank last row
+    ' isn't kept.
+    <Fact>
+    Public Sub WageRate_SavesTheSheetAndItsLines()
+        Plant()
+        Exec("DELETE d, w FROM YP_tblWageRate w LEFT JOIN YP_tblWageRateDetail d ON d.MRowID = w.MRowID WHERE w.Memo1 = 'YPT rate'")
+        Dim screen = Session.Open("YPYR")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "slkDepartID", "YPD1")
+        Session.Enter(screen, "txtMemo1", "YPT rate")
+        Dim detail = Session.Find(Of GridView)(screen, "dgvDetail")
+        Click(detail)
+        detail.SetRowCellValue(0, "EmpID", "YPE1")
+        detail.SetRowCellValue(0, "EmpRowID", "YPER1")
+        detail.SetRowCellValue(0, "KindID", "P1")
+        detail.SetRowCellValue(0, "EmpRate", 1.25D)
+        Using Session.Answer(DialogResult.OK)
+            Session.Press(screen, "btnSave")
+        End Using
+        Assert.Equal(1, CInt(CType(screen, JS_Form).iStatus))
+        Assert.Equal(1L, CLng(Value("SELECT COUNT(*) FROM YP_tblWageRate w JOIN YP_tblWageRateDetail d ON d.MRowID = w.MRowID " &
+                                     "WHERE w.Memo1 = 'YPT rate' AND w.TransID = 'YPY' AND d.EmpRowID = 'YPER1' AND d.EmpRate = 1.25")))
+        Dim list = Session.Find(Of GridView)(Session.Open("YPYR"), "dgvList")
+        Assert.Contains("YPD1", Enumerable.Range(0, list.RowCount).Select(Function(i) CStr(list.GetRowCellValue(i, "DepartID"))))
+    End Sub
+
+    ' YPZC: each capacity category is a row; its daily quantity is saved and shown on reopening. A row whose two units are the
+    ' same with two different quantities is refused, and nothing is saved.
+    <Fact>
+    Public Sub Capacity_SavesTheDailyQuantityAndRefusesUnequalSameUnits()
+        Plant()
+        Exec("DELETE FROM YP_tblCapacity WHERE TransID = 'YPZ'")
+        Dim screen = Session.Open("YPZC")
+        Dim grid = Session.Find(Of GridView)(screen, "dgbList")
+        Dim row = Enumerable.Range(0, grid.RowCount).Single(Function(i) CStr(grid.GetRowCellValue(i, "CodeID")) = "YPCAT")
+        Session.Press(screen, "btnEdit")
+        grid.SetRowCellValue(row, "UMID1", "YKG")
+        grid.SetRowCellValue(row, "DailyQty1", 500D)
+        grid.SetRowCellValue(row, "UMID2", "YKG")
+        grid.SetRowCellValue(row, "DailyQty2", 400D)
+        Session.Press(screen, "btnSave")
+        Assert.Equal(0L, CLng(Value("SELECT COUNT(*) FROM YP_tblCapacity WHERE TransID = 'YPZ'")))
+        grid.SetRowCellValue(row, "UMID2", "")
+        grid.SetRowCellValue(row, "DailyQty2", 0D)
+        Session.Press(screen, "btnSave")
+        Assert.Equal(500D, CDec(Value("SELECT DailyQty1 FROM YP_tblCapacity WHERE TransID = 'YPZ' AND CodeID = 'YPCAT'")))
+        grid = Session.Find(Of GridView)(Session.Open("YPZC"), "dgbList")
+        row = Enumerable.Range(0, grid.RowCount).Single(Function(i) CStr(grid.GetRowCellValue(i, "CodeID")) = "YPCAT")
+        Assert.Equal(500D, CDec(grid.GetRowCellValue(row, "DailyQty1")))
+    End Sub
+End Class
