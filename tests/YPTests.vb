@@ -107,4 +107,45 @@ Public Class YPTests
         row = Enumerable.Range(0, grid.RowCount).Single(Function(i) CStr(grid.GetRowCellValue(i, "CodeID")) = "YPCAT")
         Assert.Equal(500D, CDec(grid.GetRowCellValue(row, "DailyQty1")))
     End Sub
+
+    ''' <summary>Opens YPYW on YPD1, YPCAT, today's day shift, and reads the report: one line a machine.</summary>
+    Private Shared Function YarnReport() As Form
+        Dim screen = Session.Open("YPYW")
+        Session.Enter(screen, "slkDepartID", "YPD1")
+        Session.Enter(screen, "slkMacCateID", "YPCAT")
+        Session.Enter(screen, "optShift", "1N1")
+        Session.Press(Session.Find(Of Control)(screen, "JS_PrintBar1"), "btnPrint")
+        Return screen
+    End Function
+
+    ' YPYW: the yarn report lists the category's machine; its quantity, machine settings and a worker are saved, and the
+    ' report read again shows them. A quantity with no machine speed is refused.
+    <Fact>
+    Public Sub DailyWorkYarn_SavesTheMachineLineAndItsWorker()
+        Plant()
+        Exec("DELETE w, e FROM YP_tblDailyList d LEFT JOIN YP_tblDailyWork w ON w.MRowID = d.MRowID LEFT JOIN YP_tblDailyEmp e ON e.MRowID = d.MRowID WHERE d.DepartID = 'YPD1'")
+        Dim screen = YarnReport()
+        Dim items = Session.Find(Of GridView)(screen, "dgbItem")
+        Assert.Equal("YPMAC1", items.GetRowCellValue(0, "MachineID"))
+        Session.Press(screen, "btnEdit")
+        For Each f In {"QtyUM1IV", "DenierWrk", "SpeedRoll", "YarnThrd", "HourRun"}
+            items.SetRowCellValue(0, f, 120D)
+        Next
+        Dim emps = Session.Find(Of GridView)(screen, "dgvEmp")
+        Click(emps)
+        emps.SetRowCellValue(0, "ProdLineID", "YPL1")
+        emps.SetRowCellValue(0, "EmpID", "YPE1")
+        emps.SetRowCellValue(0, "EmpRowID", "YPER1")
+        emps.SetRowCellValue(0, "KindID", "P1")
+        Session.Press(screen, "btnSave")
+        Assert.Equal(0L, CLng(Value("SELECT COUNT(*) FROM YP_tblDailyWork w JOIN YP_tblDailyList d ON d.MRowID = w.MRowID WHERE d.DepartID = 'YPD1'")))
+        items.SetRowCellValue(0, "SpeedMac", 35D)
+        Session.Press(screen, "btnSave")
+        Assert.Equal(120D, CDec(Value("SELECT w.QtyUM1IV FROM YP_tblDailyWork w JOIN YP_tblDailyList d ON d.MRowID = w.MRowID " &
+                                      "WHERE d.DepartID = 'YPD1' AND d.TransID = 'YPY' AND d.ShiftCode = '1N' AND w.ShiftSub = '1N1' AND w.MachineID = 'YPMAC1'")))
+        screen = YarnReport()
+        items = Session.Find(Of GridView)(screen, "dgbItem")
+        Assert.Equal({120D, 35D}, {"QtyUM1IV", "SpeedMac"}.Select(Function(f) CDec(items.GetRowCellValue(0, f))))
+        Assert.Equal("YPE1", Session.Find(Of GridView)(screen, "dgvEmp").GetRowCellValue(0, "EmpID"))
+    End Sub
 End Class

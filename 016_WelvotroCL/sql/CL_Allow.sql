@@ -132,7 +132,8 @@ END //
 CREATE PROCEDURE CL_spObjectDepart_Load(IN UserID VARCHAR(20), IN IsAllow BOOLEAN)
 BEGIN
     SELECT o.ObjectID, o.ObjectName1, o.ObjectName2, o.ObjectName1 AS ObjectName, IFNULL(d.BranchID, '') AS BranchID,
-           IFNULL(d.SalaryAcctID, '') AS SalaryAcctID, IFNULL(d.ExpAcctID, '') AS ExpAcctID, o.IsLocked
+           IFNULL(d.SalaryAcctID, '') AS SalaryAcctID, IFNULL(d.ExpAcctID, '') AS ExpAcctID, o.IsLocked,
+           CL_fnAllow('ADD', UserID, o.ObjectID, 1) AS IsAllow
       FROM CL_tblObjectList o LEFT JOIN CL_tblObjectDepart d ON d.ObjectID = o.ObjectID
      WHERE o.IsDepartment = 1 AND o.IsLocked = 0 AND CL_fnAllow('ADD', UserID, o.ObjectID, IsAllow)
      ORDER BY o.ObjectID;
