@@ -9,3 +9,8 @@ INSERT INTO AP_tblSystemList (FilterID, CodeID, CodeName1, CodeName2, iRow) VALU
 INSERT INTO AP_tblFindBar (FindID, DataFind, DataField, DataType, DataCaption1, DataCaption2, DataFunc, iRow) VALUES
 ('YPR', 'DepartID', 'DepartID', 4, N'Bộ phận', 'Department', 'Like', 1), ('YPR', 'ApplyDate', 'ApplyDate', 3, N'Ngày áp dụng', 'Apply date', '>=', 2),
 ('YPR', 'CreatorID', 'CreatorID', 4, N'Người tạo', 'Creator', 'Like', 3);
+INSERT INTO AP_tblFindBar (FindID, DataFind, DataField, DataType, DataCaption1, DataCaption2, DataFunc, iRow) VALUES
+('YPP', 'ApplyDate', 'ApplyDate', 3, N'Ngày áp dụng', 'Apply date', '>=', 1), ('YPP', 'Memo1', 'Memo1', 4, N'Diễn giải', 'Memo', 'Like', 2),
+('YPP', 'CreatorID', 'CreatorID', 4, N'Người tạo', 'Creator', 'Like', 3),
+('YPO', 'DepartID', 'DepartID', 4, N'Bộ phận', 'Department', 'Like', 1), ('YPO', 'WorkDate', 'WorkDate', 3, N'Ngày', 'Date', '>=', 2),
+('YPO', 'CreatorID', 'CreatorID', 4, N'Người tạo', 'Creator', 'Like', 3);
