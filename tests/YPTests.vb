@@ -148,4 +148,43 @@ Public Class YPTests
         Assert.Equal({120D, 35D}, {"QtyUM1IV", "SpeedMac"}.Select(Function(f) CDec(items.GetRowCellValue(0, f))))
         Assert.Equal("YPE1", Session.Find(Of GridView)(screen, "dgvEmp").GetRowCellValue(0, "EmpID"))
     End Sub
+
+    ' YPY9: the wage run prices each machine line with the price of its machine before its model's, and shares the amount among
+    ' the report's workers by their hours; run again for the same period, it replaces its results.
+    <Fact>
+    Public Sub WageCalc_PricesTheMachineLineAndSharesItByHours()
+        Plant()
+        Exec("DELETE w, e FROM YP_tblDailyList d LEFT JOIN YP_tblDailyWork w ON w.MRowID = d.MRowID LEFT JOIN YP_tblDailyEmp e ON e.MRowID = d.MRowID WHERE d.TransID = 'YPY'")
+        Exec("DELETE FROM YP_tblDailyList WHERE TransID = 'YPY'")
+        Exec("DELETE i, p FROM YP_tblWagePrice p LEFT JOIN YP_tblWagePriceItem i ON i.MRowID = p.MRowID WHERE p.TransID = 'YPY'")
+        Exec("DELETE FROM YP_tblWageCalc WHERE TransID = 'YPY'")
+        Exec("INSERT INTO YP_tblDailyList (MRowID, TransID, DepartID, MacCateID, WorkDate, ShiftCode) VALUES ('YPT9', 'YPY', 'YPD1', 'YPCAT', CURDATE(), '1N')")
+        Exec("INSERT INTO YP_tblDailyWork (RowID, MRowID, ShiftSub, MachineID, QtyUM1IV, AdjQty1) VALUES ('YPT9W', 'YPT9', '1N1', 'YPMAC1', 90, 10)")
+        Exec("INSERT INTO HR_tblEmpList (EmpRowID, EmpID, EmpName) VALUES ('YPER2', 'YPE2', 'Công nhân thử 2') ON DUPLICATE KEY UPDATE EmpID = 'YPE2'")
+        Exec("INSERT INTO YP_tblDailyEmp (RowID, MRowID, ShiftSub, EmpRowID, SalaHour) VALUES ('YPT9E1', 'YPT9', '1N1', 'YPER1', 6), ('YPT9E2', 'YPT9', '1N1', 'YPER2', 2)")
+        Exec("INSERT INTO YP_tblWagePrice (MRowID, TransID, ApplyDate) VALUES ('YPT9P', 'YPY', DATE_SUB(CURDATE(), INTERVAL 1 DAY))")
+        Exec("INSERT INTO YP_tblWagePriceItem (RowID, MRowID, ModelID, PriceStd) VALUES ('YPT9P1', 'YPT9P', 'YPMOD', 1)")
+        Exec("INSERT INTO YP_tblWagePriceItem (RowID, MRowID, MachineID, PriceStd) VALUES ('YPT9P2', 'YPT9P', 'YPMAC1', 2)")
+        For run = 1 To 2
+            Dim failed As Exception = Nothing
+            Dim timer As New Timer With {.Interval = 100}
+            AddHandler timer.Tick, Sub()
+                                       Dim f = Application.OpenForms.OfType(Of YP_frmMaster_Calc).FirstOrDefault(Function(x) x.Modal)
+                                       If f Is Nothing Then Return
+                                       timer.Stop()
+                                       Try
+                                           Session.Press(Session.Find(Of Control)(f, "JS_PrintBar1"), "btnPrint")
+                                       Catch ex As Exception
+                                           failed = ex
+                                       End Try
+                                       f.Close()
+                                   End Sub
+            timer.Start()
+            Welvotro.AP.AP_Menu.MenuMdi(New JS_MenuAllow With {.MenuID = "YPY9"})
+            timer.Dispose()
+            If failed IsNot Nothing Then Throw failed
+        Next
+        Assert.Equal(150D, CDec(Value("SELECT SUM(SalaAmt) FROM YP_tblWageCalc WHERE TransID = 'YPY' AND EmpRowID = 'YPER1'")))
+        Assert.Equal(50D, CDec(Value("SELECT SUM(SalaAmt) FROM YP_tblWageCalc WHERE TransID = 'YPY' AND EmpRowID = 'YPER2'")))
+    End Sub
 End Class
