@@ -159,7 +159,7 @@ Public Class YPTests
         Exec("DELETE i, p FROM YP_tblWagePrice p LEFT JOIN YP_tblWagePriceItem i ON i.MRowID = p.MRowID WHERE p.TransID = 'YPY'")
         Exec("DELETE FROM YP_tblWageCalc WHERE TransID = 'YPY'")
         Exec("INSERT INTO YP_tblDailyList (MRowID, TransID, DepartID, MacCateID, WorkDate, ShiftCode) VALUES ('YPT9', 'YPY', 'YPD1', 'YPCAT', CURDATE(), '1N')")
-        Exec("INSERT INTO YP_tblDailyWork (RowID, MRowID, ShiftSub, MachineID, QtyUM1IV, AdjQty1) VALUES ('YPT9W', 'YPT9', '1N1', 'YPMAC1', 90, 10)")
+        Exec("INSERT INTO YP_tblDailyWork (RowID, MRowID, ShiftSub, MachineID, QtyUM1IV, AdjQty1, SalaQty1) VALUES ('YPT9W', 'YPT9', '1N1', 'YPMAC1', 90, 10, 100)")
         Exec("INSERT INTO HR_tblEmpList (EmpRowID, EmpID, EmpName) VALUES ('YPER2', 'YPE2', 'Công nhân thử 2') ON DUPLICATE KEY UPDATE EmpID = 'YPE2'")
         Exec("INSERT INTO YP_tblDailyEmp (RowID, MRowID, ShiftSub, EmpRowID, SalaHour) VALUES ('YPT9E1', 'YPT9', '1N1', 'YPER1', 6), ('YPT9E2', 'YPT9', '1N1', 'YPER2', 2)")
         Exec("INSERT INTO YP_tblWagePrice (MRowID, TransID, ApplyDate) VALUES ('YPT9P', 'YPY', DATE_SUB(CURDATE(), INTERVAL 1 DAY))")

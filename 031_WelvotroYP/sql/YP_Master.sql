@@ -1,9 +1,9 @@
 -- The wage calculation of a production line (YP_frmMaster_Calc; menu YP?9) over a period: each daily report's machine line
--- earns its wage quantity (stock-in plus adjustment, first unit) times the standard wage price of the line's price sheet in
--- force on the work day (the latest sheet dated on or before it; its line for the machine, else for the machine's model, else
--- for its production line, else the line with none of them), and the report's workers of that sub-shift share the amount by
--- their hours (equally when no hours are entered). Results go to YP_tblWageCalc by period; a period that overlaps another
--- calculated one without being the same is shown and kept unless the user asks to delete it (IsDel).
+-- earns its wage quantity (first unit: stock-in plus adjustment, unless the report gives it) times the standard wage price
+-- of the line's price sheet in force on the work day (the latest sheet dated on or before it; its line for the machine, else
+-- for the machine's model, else for its production line, else the line with none of them), and the report's workers of that
+-- sub-shift share the amount by their hours (equally when no hours are entered). Results go to YP_tblWageCalc by period; a
+-- period that overlaps another calculated one without being the same is shown and kept unless the user asks to delete it.
 
 CREATE TABLE YP_tblWageCalc (
     RowID     BIGINT        NOT NULL AUTO_INCREMENT PRIMARY KEY,
@@ -45,7 +45,7 @@ BEGIN
     DECLARE t VARCHAR(10) DEFAULT LEFT(IFNULL(MenuID, ''), 3);
     DROP TEMPORARY TABLE IF EXISTS YP_tmpCalc;
     CREATE TEMPORARY TABLE YP_tmpCalc AS
-    SELECT w.RowID AS DRowID, w.MRowID, w.ShiftSub, w.MachineID, d.WorkDate, w.QtyUM1IV + w.AdjQty1 AS SalaQty,
+    SELECT w.RowID AS DRowID, w.MRowID, w.ShiftSub, w.MachineID, d.WorkDate, w.SalaQty1 AS SalaQty,
            IFNULL((SELECT i.PriceStd FROM YP_tblWagePriceItem i JOIN YP_tblWagePrice p ON p.MRowID = i.MRowID
                     WHERE p.TransID = t AND p.ApplyDate <= d.WorkDate
                       AND (i.MachineID = w.MachineID OR (i.MachineID = '' AND (i.ModelID = m.ModelID OR (i.ModelID = '' AND (i.ProdLineID = m.ProdLineID OR i.ProdLineID = '')))))
