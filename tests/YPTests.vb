@@ -187,4 +187,19 @@ Public Class YPTests
         Assert.Equal(150D, CDec(Value("SELECT SUM(SalaAmt) FROM YP_tblWageCalc WHERE TransID = 'YPY' AND EmpRowID = 'YPER1'")))
         Assert.Equal(50D, CDec(Value("SELECT SUM(SalaAmt) FROM YP_tblWageCalc WHERE TransID = 'YPY' AND EmpRowID = 'YPER2'")))
     End Sub
+
+    ' YPY34: the wage rate report shows each worker's rate on the latest sheet of the department dated on or before its date.
+    <Fact>
+    Public Sub RateReport_ShowsTheRateInForce()
+        Plant()
+        Exec("DELETE d, w FROM YP_tblWageRate w LEFT JOIN YP_tblWageRateDetail d ON d.MRowID = w.MRowID WHERE w.DepartID = 'YPD1'")
+        Exec("INSERT INTO YP_tblWageRate (MRowID, TransID, DepartID, ApplyDate) VALUES ('YPT34A', 'YPY', 'YPD1', DATE_SUB(CURDATE(), INTERVAL 60 DAY)), " &
+             "('YPT34B', 'YPY', 'YPD1', DATE_SUB(CURDATE(), INTERVAL 40 DAY)), ('YPT34C', 'YPY', 'YPD1', DATE_ADD(CURDATE(), INTERVAL 400 DAY))")
+        Exec("INSERT INTO YP_tblWageRateDetail (RowID, MRowID, EmpRowID, EmpRate) VALUES ('YPT34A1', 'YPT34A', 'YPER1', 1.1), ('YPT34B1', 'YPT34B', 'YPER1', 1.3), ('YPT34C1', 'YPT34C', 'YPER1', 1.7)")
+        Dim screen = Session.Open("YPY34")
+        Session.Press(Session.Find(Of Control)(screen, "JS_PrintBar1"), "btnGrid")
+        Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
+        Dim rates = Enumerable.Range(0, grid.RowCount).Where(Function(i) CStr(grid.GetRowCellValue(i, "EmpID")) = "YPE1").Select(Function(i) CDec(grid.GetRowCellValue(i, "EmpRate"))).ToList()
+        Assert.Equal({1.3D}, rates)
+    End Sub
 End Class
