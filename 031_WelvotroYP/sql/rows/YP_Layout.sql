@@ -1,6 +1,6 @@
 -- Start-up rows: the grid layouts of YP's entry screens (AP_tblGridList, AP_tblGridColu), written through a helper that
 -- is dropped again: each column 'Name' or 'Name:Editor' (6 combo, 10 search, 1 number, 5 check, 3 date) or
--- 'Name:Editor:Type' (1 integer, 2 decimal, 3 date, 4 text); editable columns are those with an editor.
+-- 'Name:Editor:Type' (1 integer, 2 decimal, 3 date, 4 text); editable columns are those with an editor; the captions by name.
 -- GridIDs: the daily reports by menu code (YP?W) with their workers (YPW?E), the wage price sheets (YPP, YPPI items,
 -- YPPE workers), the other work sheets (YPO list, YPOD/YPLD/YPGD lines, YPGE workers), the delivery orders (YPVR),
 -- the shift schedule (YPI, YPB, YPA), the wage calculation (YPX9).
@@ -19,7 +19,32 @@ BEGIN
         SET ty = IF(LENGTH(tok) - LENGTH(REPLACE(tok, ':', '')) = 2, CAST(SUBSTRING_INDEX(tok, ':', -1) AS INT),
                  CASE ed WHEN 1 THEN 2 WHEN 3 THEN 3 WHEN 5 THEN 1 ELSE 4 END);
         INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex, IsVisible, IsSum, IsAllowEdit)
-        VALUES (GridID, nm, nm, nm, IF(ty = 4, 110, 80), ty, ed, IF(ty = 2, 'N2', ''), i, IF(nm IN ('RowID', 'MRowID', 'EmpRowID'), 0, 1),
+        VALUES (GridID, nm, nm, CASE nm
+                 WHEN 'MachineID' THEN N'Máy' WHEN 'MachineName1' THEN N'Tên máy' WHEN 'ItemID' THEN N'Mã hàng' WHEN 'ItemName1' THEN N'Tên hàng'
+                 WHEN 'StepID' THEN N'Công đoạn' WHEN 'StepName1' THEN N'Tên công đoạn' WHEN 'UMID1' THEN N'ĐVT 1' WHEN 'UMID2' THEN N'ĐVT 2'
+                 WHEN 'UMID' THEN N'ĐVT' WHEN 'DenierStd' THEN N'Denier chuẩn' WHEN 'DenierWrk' THEN N'Denier thực tế' WHEN 'QtyUM1MF' THEN N'SL SX (1)'
+                 WHEN 'QtyUM2MF' THEN N'SL SX (2)' WHEN 'QtyUM1IV' THEN N'SL nhập kho (1)' WHEN 'QtyUM2IV' THEN N'SL nhập kho (2)' WHEN 'AdjQty1' THEN N'Điều chỉnh (1)'
+                 WHEN 'AdjQty2' THEN N'Điều chỉnh (2)' WHEN 'SalaQty1' THEN N'SL tính lương (1)' WHEN 'SalaQty2' THEN N'SL tính lương (2)' WHEN 'SpeedMac' THEN N'Tốc độ máy'
+                 WHEN 'SpeedRoll' THEN N'Tốc độ cuộn' WHEN 'HourRun' THEN N'Giờ chạy' WHEN 'HourStop' THEN N'Giờ dừng' WHEN 'YarnThrd' THEN N'Số sợi'
+                 WHEN 'AdjNote' THEN N'Lý do điều chỉnh' WHEN 'Remark' THEN N'Ghi chú' WHEN 'ProdLineID' THEN N'Dây chuyền' WHEN 'ProdLineName1' THEN N'Tên dây chuyền'
+                 WHEN 'EmpID' THEN N'Mã NV' WHEN 'EmpName' THEN N'Họ tên' WHEN 'KindID' THEN N'Loại công' WHEN 'SalaHour' THEN N'Giờ công'
+                 WHEN 'ModelID' THEN N'Kiểu máy' WHEN 'ModelName1' THEN N'Tên kiểu máy' WHEN 'SeriesID' THEN N'Series' WHEN 'SeriesName1' THEN N'Tên series'
+                 WHEN 'PriceStd' THEN N'Đơn giá chuẩn' WHEN 'MacEmp' THEN N'Số người/máy' WHEN 'ShiftAvg' THEN N'BQ/ca' WHEN 'DepartID' THEN N'Bộ phận' WHEN 'DepartName' THEN N'Tên bộ phận' WHEN 'ApplyDate' THEN N'Ngày áp dụng'
+                 WHEN 'Memo1' THEN N'Diễn giải' WHEN 'CreatorID' THEN N'Người tạo' WHEN 'WorkDate' THEN N'Ngày' WHEN 'SalaUMID' THEN N'ĐVT lương'
+                 WHEN 'SalaQty' THEN N'SL tính lương' WHEN 'PrevProdID' THEN N'Công đoạn trước' WHEN 'DevDate' THEN N'Ngày giao' WHEN 'DevTruckID' THEN N'Xe giao'
+                 WHEN 'QtyUM1' THEN N'Số lượng (1)' WHEN 'QtyUM2' THEN N'Số lượng (2)' WHEN 'Noted1' THEN N'Ghi chú 1' WHEN 'Noted2' THEN N'Ghi chú 2'
+                 WHEN 'SalaAmt' THEN N'Tiền lương' WHEN 'Emp1ID' THEN N'Mã NV 1' WHEN 'Emp1Name' THEN N'Họ tên 1' WHEN 'Kind1ID' THEN N'Loại công 1'
+                 WHEN 'Step1ID' THEN N'Công đoạn 1' WHEN 'Emp2ID' THEN N'Mã NV 2' WHEN 'Emp2Name' THEN N'Họ tên 2' WHEN 'Kind2ID' THEN N'Loại công 2'
+                 WHEN 'Step2ID' THEN N'Công đoạn 2' WHEN 'Emp3ID' THEN N'Mã NV 3' WHEN 'Emp3Name' THEN N'Họ tên 3' WHEN 'Kind3ID' THEN N'Loại công 3'
+                 WHEN 'Step3ID' THEN N'Công đoạn 3' WHEN 'Emp4ID' THEN N'Mã NV 4' WHEN 'Emp4Name' THEN N'Họ tên 4' WHEN 'Kind4ID' THEN N'Loại công 4'
+                 WHEN 'Step4ID' THEN N'Công đoạn 4' WHEN 'Emp01ID' THEN N'NV 1' WHEN 'Emp02ID' THEN N'NV 2' WHEN 'Emp03ID' THEN N'NV 3'
+                 WHEN 'Emp04ID' THEN N'NV 4' WHEN 'Emp05ID' THEN N'NV 5' WHEN 'Emp06ID' THEN N'NV 6' WHEN 'Emp07ID' THEN N'NV 7'
+                 WHEN 'Emp08ID' THEN N'NV 8' WHEN 'Emp09ID' THEN N'NV 9' WHEN 'Emp10ID' THEN N'NV 10' WHEN 'Emp11ID' THEN N'NV 11'
+                 WHEN 'Emp12ID' THEN N'NV 12' WHEN 'Emp13ID' THEN N'NV 13' WHEN 'Emp14ID' THEN N'NV 14' WHEN 'Emp15ID' THEN N'NV 15'
+                 WHEN 'Emp16ID' THEN N'NV 16' WHEN 'Emp17ID' THEN N'NV 17' WHEN 'Emp18ID' THEN N'NV 18' WHEN 'Emp19ID' THEN N'NV 19'
+                 WHEN 'Emp20ID' THEN N'NV 20'
+                 ELSE nm END,
+                IF(ty = 4, 110, 80), ty, ed, IF(ty = 2, 'N2', ''), i, IF(nm IN ('RowID', 'MRowID', 'EmpRowID'), 0, 1),
                 IF(ty = 2, 1, 0), IF(ed IN (0, 5), 0, 1));
         SET i = i + 1;
     END WHILE;
@@ -44,8 +69,8 @@ CALL YP_spRowsGrid('YPEW', N'Báo cáo sản xuất: Hoàn tất', 0, 'MachineID
 CALL YP_spRowsGrid('YPPW', N'Báo cáo sản xuất: Đóng gói', 0, 'MachineID,MachineName1,ItemID,ItemName1,UMID1,UMID2,QtyUM1IV:1,QtyUM2IV:1,AdjQty1:1,AdjQty2:1,SalaQty1:0:2,SalaQty2:0:2,Emp1ID:10,Emp1Name,Kind1ID:6,Step1ID:10,Emp2ID:10,Emp2Name,Kind2ID:6,Step2ID:10,Emp3ID:10,Emp3Name,Kind3ID:6,Step3ID:10,Emp4ID:10,Emp4Name,Kind4ID:6,Step4ID:10,Remark:4,RowID,MRowID');
 -- The wage price sheets.
 CALL YP_spRowsGrid('YPP', N'Bảng giá lương', 1, 'DepartID,DepartName,ApplyDate:0:3,Memo1,CreatorID,MRowID');
-CALL YP_spRowsGrid('YPPI', N'Chi tiết bảng giá lương', 0, 'ModelID:10,ModelName1,ProdLineID:10,ProdLineName1,MachineID:10,MachineName1,KindID:6,SeriesID:10,SeriesName1,ItemID:10,ItemName1,StepID:10,StepName1,UMID:6,WagePrice:1,RowID');
-CALL YP_spRowsGrid('YPPE', N'Giá lương theo nhân viên', 0, 'EmpID:10,EmpName,WagePrice:1,EmpRowID,RowID');
+CALL YP_spRowsGrid('YPPI', N'Chi tiết bảng giá lương', 0, 'ModelID:10,ModelName1,ProdLineID:10,ProdLineName1,MachineID:10,MachineName1,KindID:6,SeriesID:10,SeriesName1,ItemID:10,ItemName1,StepID:10,StepName1,UMID:6,MacEmp:1,ShiftAvg:1,PriceStd:1,PriceRate:1,PriceOver:1,PriceDff:1,Price11:1,Price12:1,Price21:1,Price22:1,RowID');
+CALL YP_spRowsGrid('YPPE', N'Giá lương theo nhân viên', 0, 'DepartID,EmpID:10,EmpName,EmpRowID,RowID');
 -- The other work sheets (one worker a line, twenty workers a line, one sheet of workers).
 CALL YP_spRowsGrid('YPO', N'Công sản phẩm khác', 1, 'WorkDate:0:3,DepartID,DepartName,Memo1,CreatorID,MRowID');
 CALL YP_spRowsGrid('YPOD', N'Chi tiết công sản phẩm khác', 0, 'ModelID:10,ModelName1,ProdLineID:10,ProdLineName1,MachineID:10,MachineName1,SeriesID:10,SeriesName1,ItemID:10,ItemName1,PrevProdID,StepID:10,StepName1,SalaUMID:6,SalaQty:1,Emp01ID:10,Emp01Name,T01:1,T02:1,T21:1,T24:1,L01:1,L04:1,RowID');
