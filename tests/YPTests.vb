@@ -1,0 +1,205 @@
+Imports DevExpress.XtraGrid.Views.Grid
+Imports Welvotro.YP
+
+' YP, the production lines' daily reports and wages: the settings per user, the wage rate sheets, the production capacity and
+' the yarn line's daily report, on a department, machine category, model, machine, line and worker put in as rows.
+<Collection("Program")>
+Public Class YPTests
+    Private Shared Sub Exec(sql As String)
+        With JS_SVR
+            .SqlCmdType = CommandType.Text
+            .SqlText = sql
+            .SqlParaClear()
+            .ExecNonTrans()
+        End With
+    End Sub
+
+    Private Shared Function Value(sql As String) As Object
+        With JS_SVR
+            .SqlCmdType = CommandType.Text
+            .SqlText = sql
+            .SqlParaClear()
+            Dim t = .ReturnDataTable()
+            Return If(t.Rows.Count = 0, Nothing, t.Rows(0)(0))
+        End With
+    End Function
+
+    ''' <summary>Department YPD1; capacity category YPCAT, model YPMOD, machine YPMAC1 of YPD1 on line YPL1; worker YPE1.</summary>
+    Private Shared Sub Plant()
+        Exec("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, IsDepartment) VALUES ('YPD1', 'Xưởng sợi thử', 1)")
+        Exec("INSERT IGNORE INTO EM_tblCategory (MacCateID, MacCateName1, IsCap) VALUES ('YPCAT', 'Máy kéo sợi thử', 1)")
+        Exec("INSERT IGNORE INTO EM_tblModel (ModelID, ModelName1, MacCateID) VALUES ('YPMOD', 'Kiểu máy sợi thử', 'YPCAT')")
+        Exec("INSERT IGNORE INTO EM_tblProdLine (ProdLineID, ProdLineName1) VALUES ('YPL1', 'Dây chuyền thử')")
+        Exec("INSERT IGNORE INTO EM_tblMachine (MachineID, MachineName1, ModelID, ProdLineID, DepartID) VALUES ('YPMAC1', 'Máy sợi 1', 'YPMOD', 'YPL1', 'YPD1')")
+        Exec("INSERT IGNORE INTO HR_tblEmpList (EmpRowID, EmpID, EmpName) VALUES ('YPER1', 'YPE1', 'Công nhân thử')")
+        Exec("INSERT IGNORE INTO CL_tblItemUM (UMID, UMName1) VALUES ('YKG', 'Kg thử')")
+        JS_dtDepart = Nothing : JS_dtUnit = Nothing
+    End Sub
+
+    Private Shared Sub Click(view As Object)
+        view.GetType().GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public,
+                                 Nothing, {GetType(EventArgs)}, Nothing)?.Invoke(view, {EventArgs.Empty})
+    End Sub
+
+    ' YPZS: the user's own settings are saved and read back; the lock date set for the user stays.
+    <Fact>
+    Public Sub Setup_SavesTheUsersSettings()
+        Exec("DELETE FROM YP_tblSetup WHERE UserID = 'ADMIN'")
+        Exec("INSERT INTO YP_tblSetup (UserID, LockedDate) VALUES ('ADMIN', '2001-02-03')")
+        Dim screen = Session.Open("YPZS")
+        Session.Press(screen, "btnEdit")
+        Session.Enter(screen, "txtDepartID", "YPD1;YPD2")
+        Session.Press(screen, "btnSave")
+        Dim setup As New YP_clsSetup With {.UserID = "ADMIN"}
+        setup.DataGet()
+        Assert.Equal("YPD1;YPD2", setup.DepartID)
+        Assert.Equal(#2/3/2001#, setup.LockedDate)
+        Exec("DELETE FROM YP_tblSetup WHERE UserID = 'ADMIN'")
+    End Sub
+
+    ' YPYR: a wage rate sheet with a worker's rate is saved with its line and listed on reopening; the grid's blank last row
+    ' isn't kept.
+    <Fact>
+    Public Sub WageRate_SavesTheSheetAndItsLines()
+        Plant()
+        Exec("DELETE d, w FROM YP_tblWageRate w LEFT JOIN YP_tblWageRateDetail d ON d.MRowID = w.MRowID WHERE w.Memo1 = 'YPT rate'")
+        Dim screen = Session.Open("YPYR")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "slkDepartID", "YPD1")
+        Session.Enter(screen, "txtMemo1", "YPT rate")
+        Dim detail = Session.Find(Of GridView)(screen, "dgvDetail")
+        Click(detail)
+        detail.SetRowCellValue(0, "EmpID", "YPE1")
+        detail.SetRowCellValue(0, "EmpRowID", "YPER1")
+        detail.SetRowCellValue(0, "KindID", "P1")
+        detail.SetRowCellValue(0, "EmpRate", 1.25D)
+        Using Session.Answer(DialogResult.OK)
+            Session.Press(screen, "btnSave")
+        End Using
+        Assert.Equal(1, CInt(CType(screen, JS_Form).iStatus))
+        Assert.Equal(1L, CLng(Value("SELECT COUNT(*) FROM YP_tblWageRate w JOIN YP_tblWageRateDetail d ON d.MRowID = w.MRowID " &
+                                     "WHERE w.Memo1 = 'YPT rate' AND w.TransID = 'YPY' AND d.EmpRowID = 'YPER1' AND d.EmpRate = 1.25")))
+        Dim list = Session.Find(Of GridView)(Session.Open("YPYR"), "dgvList")
+        Assert.Contains("YPD1", Enumerable.Range(0, list.RowCount).Select(Function(i) CStr(list.GetRowCellValue(i, "DepartID"))))
+    End Sub
+
+    ' YPZC: each capacity category is a row; its daily quantity is saved and shown on reopening. A row whose two units are the
+    ' same with two different quantities is refused, and nothing is saved.
+    <Fact>
+    Public Sub Capacity_SavesTheDailyQuantityAndRefusesUnequalSameUnits()
+        Plant()
+        Exec("DELETE FROM YP_tblCapacity WHERE TransID = 'YPZ'")
+        Dim screen = Session.Open("YPZC")
+        Dim grid = Session.Find(Of GridView)(screen, "dgbList")
+        Dim row = Enumerable.Range(0, grid.RowCount).Single(Function(i) CStr(grid.GetRowCellValue(i, "CodeID")) = "YPCAT")
+        Session.Press(screen, "btnEdit")
+        grid.SetRowCellValue(row, "UMID1", "YKG")
+        grid.SetRowCellValue(row, "DailyQty1", 500D)
+        grid.SetRowCellValue(row, "UMID2", "YKG")
+        grid.SetRowCellValue(row, "DailyQty2", 400D)
+        Session.Press(screen, "btnSave")
+        Assert.Equal(0L, CLng(Value("SELECT COUNT(*) FROM YP_tblCapacity WHERE TransID = 'YPZ'")))
+        grid.SetRowCellValue(row, "UMID2", "")
+        grid.SetRowCellValue(row, "DailyQty2", 0D)
+        Session.Press(screen, "btnSave")
+        Assert.Equal(500D, CDec(Value("SELECT DailyQty1 FROM YP_tblCapacity WHERE TransID = 'YPZ' AND CodeID = 'YPCAT'")))
+        grid = Session.Find(Of GridView)(Session.Open("YPZC"), "dgbList")
+        row = Enumerable.Range(0, grid.RowCount).Single(Function(i) CStr(grid.GetRowCellValue(i, "CodeID")) = "YPCAT")
+        Assert.Equal(500D, CDec(grid.GetRowCellValue(row, "DailyQty1")))
+    End Sub
+
+    ''' <summary>Opens YPYW on YPD1, YPCAT, today's day shift, and reads the report: one line a machine.</summary>
+    Private Shared Function YarnReport() As Form
+        Dim screen = Session.Open("YPYW")
+        Session.Enter(screen, "slkDepartID", "YPD1")
+        Session.Enter(screen, "slkMacCateID", "YPCAT")
+        Session.Enter(screen, "optShift", "1N1")
+        Session.Press(Session.Find(Of Control)(screen, "JS_PrintBar1"), "btnPrint")
+        Return screen
+    End Function
+
+    ' YPYW: the yarn report lists the category's machine; its quantity, machine settings and a worker are saved, and the
+    ' report read again shows them. A quantity with no machine speed is refused.
+    <Fact>
+    Public Sub DailyWorkYarn_SavesTheMachineLineAndItsWorker()
+        Plant()
+        Exec("DELETE w, e FROM YP_tblDailyList d LEFT JOIN YP_tblDailyWork w ON w.MRowID = d.MRowID LEFT JOIN YP_tblDailyEmp e ON e.MRowID = d.MRowID WHERE d.DepartID = 'YPD1'")
+        Dim screen = YarnReport()
+        Dim items = Session.Find(Of GridView)(screen, "dgbItem")
+        Assert.Equal("YPMAC1", items.GetRowCellValue(0, "MachineID"))
+        Session.Press(screen, "btnEdit")
+        For Each f In {"QtyUM1IV", "DenierWrk", "SpeedRoll", "YarnThrd", "HourRun"}
+            items.SetRowCellValue(0, f, 120D)
+        Next
+        Dim emps = Session.Find(Of GridView)(screen, "dgvEmp")
+        Click(emps)
+        emps.SetRowCellValue(0, "ProdLineID", "YPL1")
+        emps.SetRowCellValue(0, "EmpID", "YPE1")
+        emps.SetRowCellValue(0, "EmpRowID", "YPER1")
+        emps.SetRowCellValue(0, "KindID", "P1")
+        Session.Press(screen, "btnSave")
+        Assert.Equal(0L, CLng(Value("SELECT COUNT(*) FROM YP_tblDailyWork w JOIN YP_tblDailyList d ON d.MRowID = w.MRowID WHERE d.DepartID = 'YPD1'")))
+        items.SetRowCellValue(0, "SpeedMac", 35D)
+        Session.Press(screen, "btnSave")
+        Assert.Equal(120D, CDec(Value("SELECT w.QtyUM1IV FROM YP_tblDailyWork w JOIN YP_tblDailyList d ON d.MRowID = w.MRowID " &
+                                      "WHERE d.DepartID = 'YPD1' AND d.TransID = 'YPY' AND d.ShiftCode = '1N' AND w.ShiftSub = '1N1' AND w.MachineID = 'YPMAC1'")))
+        screen = YarnReport()
+        items = Session.Find(Of GridView)(screen, "dgbItem")
+        Assert.Equal({120D, 35D}, {"QtyUM1IV", "SpeedMac"}.Select(Function(f) CDec(items.GetRowCellValue(0, f))))
+        Assert.Equal("YPE1", Session.Find(Of GridView)(screen, "dgvEmp").GetRowCellValue(0, "EmpID"))
+    End Sub
+
+    ' YPY9: the wage run prices each machine line with the price of its machine before its model's, and shares the amount among
+    ' the report's workers by their hours; run again for the same period, it replaces its results.
+    <Fact>
+    Public Sub WageCalc_PricesTheMachineLineAndSharesItByHours()
+        Plant()
+        Exec("DELETE w, e FROM YP_tblDailyList d LEFT JOIN YP_tblDailyWork w ON w.MRowID = d.MRowID LEFT JOIN YP_tblDailyEmp e ON e.MRowID = d.MRowID WHERE d.TransID = 'YPY'")
+        Exec("DELETE FROM YP_tblDailyList WHERE TransID = 'YPY'")
+        Exec("DELETE i, p FROM YP_tblWagePrice p LEFT JOIN YP_tblWagePriceItem i ON i.MRowID = p.MRowID WHERE p.TransID = 'YPY'")
+        Exec("DELETE FROM YP_tblWageCalc WHERE TransID = 'YPY'")
+        Exec("INSERT INTO YP_tblDailyList (MRowID, TransID, DepartID, MacCateID, WorkDate, ShiftCode) VALUES ('YPT9', 'YPY', 'YPD1', 'YPCAT', CURDATE(), '1N')")
+        Exec("INSERT INTO YP_tblDailyWork (RowID, MRowID, ShiftSub, MachineID, QtyUM1IV, AdjQty1, SalaQty1) VALUES ('YPT9W', 'YPT9', '1N1', 'YPMAC1', 90, 10, 100)")
+        Exec("INSERT INTO HR_tblEmpList (EmpRowID, EmpID, EmpName) VALUES ('YPER2', 'YPE2', 'Công nhân thử 2') ON DUPLICATE KEY UPDATE EmpID = 'YPE2'")
+        Exec("INSERT INTO YP_tblDailyEmp (RowID, MRowID, ShiftSub, EmpRowID, SalaHour) VALUES ('YPT9E1', 'YPT9', '1N1', 'YPER1', 6), ('YPT9E2', 'YPT9', '1N1', 'YPER2', 2)")
+        Exec("INSERT INTO YP_tblWagePrice (MRowID, TransID, ApplyDate) VALUES ('YPT9P', 'YPY', DATE_SUB(CURDATE(), INTERVAL 1 DAY))")
+        Exec("INSERT INTO YP_tblWagePriceItem (RowID, MRowID, ModelID, PriceStd) VALUES ('YPT9P1', 'YPT9P', 'YPMOD', 1)")
+        Exec("INSERT INTO YP_tblWagePriceItem (RowID, MRowID, MachineID, PriceStd) VALUES ('YPT9P2', 'YPT9P', 'YPMAC1', 2)")
+        For run = 1 To 2
+            Dim failed As Exception = Nothing
+            Dim timer As New Timer With {.Interval = 100}
+            AddHandler timer.Tick, Sub()
+                                       Dim f = Application.OpenForms.OfType(Of YP_frmMaster_Calc).FirstOrDefault(Function(x) x.Modal)
+                                       If f Is Nothing Then Return
+                                       timer.Stop()
+                                       Try
+                                           Session.Press(Session.Find(Of Control)(f, "JS_PrintBar1"), "btnPrint")
+                                       Catch ex As Exception
+                                           failed = ex
+                                       End Try
+                                       f.Close()
+                                   End Sub
+            timer.Start()
+            Welvotro.AP.AP_Menu.MenuMdi(New JS_MenuAllow With {.MenuID = "YPY9"})
+            timer.Dispose()
+            If failed IsNot Nothing Then Throw failed
+        Next
+        Assert.Equal(150D, CDec(Value("SELECT SUM(SalaAmt) FROM YP_tblWageCalc WHERE TransID = 'YPY' AND EmpRowID = 'YPER1'")))
+        Assert.Equal(50D, CDec(Value("SELECT SUM(SalaAmt) FROM YP_tblWageCalc WHERE TransID = 'YPY' AND EmpRowID = 'YPER2'")))
+    End Sub
+
+    ' YPY34: the wage rate report shows each worker's rate on the latest sheet of the department dated on or before its date.
+    <Fact>
+    Public Sub RateReport_ShowsTheRateInForce()
+        Plant()
+        Exec("DELETE d, w FROM YP_tblWageRate w LEFT JOIN YP_tblWageRateDetail d ON d.MRowID = w.MRowID WHERE w.DepartID = 'YPD1'")
+        Exec("INSERT INTO YP_tblWageRate (MRowID, TransID, DepartID, ApplyDate) VALUES ('YPT34A', 'YPY', 'YPD1', DATE_SUB(CURDATE(), INTERVAL 60 DAY)), " &
+             "('YPT34B', 'YPY', 'YPD1', DATE_SUB(CURDATE(), INTERVAL 40 DAY)), ('YPT34C', 'YPY', 'YPD1', DATE_ADD(CURDATE(), INTERVAL 400 DAY))")
+        Exec("INSERT INTO YP_tblWageRateDetail (RowID, MRowID, EmpRowID, EmpRate) VALUES ('YPT34A1', 'YPT34A', 'YPER1', 1.1), ('YPT34B1', 'YPT34B', 'YPER1', 1.3), ('YPT34C1', 'YPT34C', 'YPER1', 1.7)")
+        Dim screen = Session.Open("YPY34")
+        Session.Press(Session.Find(Of Control)(screen, "JS_PrintBar1"), "btnGrid")
+        Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
+        Dim rates = Enumerable.Range(0, grid.RowCount).Where(Function(i) CStr(grid.GetRowCellValue(i, "EmpID")) = "YPE1").Select(Function(i) CDec(grid.GetRowCellValue(i, "EmpRate"))).ToList()
+        Assert.Equal({1.3D}, rates)
+    End Sub
+End Class
