@@ -263,8 +263,9 @@ L0:
         ItemNew()
     End Sub
     Private Function ItemNew() As DataRow
-        ItemNew = List.ItemNew()
+        Dim dr As DataRow = List.ItemNew()
         ' Each new line starts in the default store.
-        ItemNew("StoreID") = DefaultPM.StoreID
+        dr("StoreID") = DefaultPM.StoreID
+        Return dr
     End Function
 End Class
