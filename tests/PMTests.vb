@@ -121,7 +121,14 @@ Public Class PMTests
     <InlineData("PM85")>
     <InlineData("PM89")>
     Public Sub Screen_OpensFromTheMenu(code As String)
-        Dim screen = Session.Open(code)
-        Assert.True(screen.Visible)
+        Dim failed As Exception = Nothing
+        Dim handler As Threading.ThreadExceptionEventHandler = Sub(s, e) failed = e.Exception
+        AddHandler Application.ThreadException, handler
+        Try
+            Assert.True(Session.Open(code).Visible)
+        Finally
+            RemoveHandler Application.ThreadException, handler
+        End Try
+        Assert.Null(failed)
     End Sub
 End Class
