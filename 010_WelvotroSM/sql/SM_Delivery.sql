@@ -44,6 +44,25 @@ CREATE TABLE SM_tblDeliveryItem (
     StoreID    VARCHAR(50)   NOT NULL DEFAULT '',
     LocalID    VARCHAR(50)   NOT NULL DEFAULT '',
     iRow       INT           NOT NULL DEFAULT 0,
+    PercentDis    DECIMAL(18,4) NOT NULL DEFAULT 0,
+    OrglAmtDis    DECIMAL(18,4) NOT NULL DEFAULT 0,
+    BaseAmtDis    DECIMAL(18,4) NOT NULL DEFAULT 0,
+    OrglAmtBefVat DECIMAL(18,4) NOT NULL DEFAULT 0,
+    BaseAmtBefVat DECIMAL(18,4) NOT NULL DEFAULT 0,
+    CostUM1       DECIMAL(18,4) NOT NULL DEFAULT 0,
+    CostUM2       DECIMAL(18,4) NOT NULL DEFAULT 0,
+    CostAmt       DECIMAL(18,4) NOT NULL DEFAULT 0,
+    IvmAcctID     VARCHAR(50)   NOT NULL DEFAULT '',
+    OffAcctID     VARCHAR(50)   NOT NULL DEFAULT '',
+    SaleAcctID    VARCHAR(50)   NOT NULL DEFAULT '',
+    DisAcctID     VARCHAR(50)   NOT NULL DEFAULT '',
+    ProjID        VARCHAR(50)   NOT NULL DEFAULT '',
+    SignalID      VARCHAR(10)   NOT NULL DEFAULT '',
+    IdentityID    VARCHAR(50)   NOT NULL DEFAULT '',
+    RdRowID       VARCHAR(20)   NOT NULL DEFAULT '',
+    IsScale       BOOLEAN       NOT NULL DEFAULT 0,
+    IsFixed       BOOLEAN       NOT NULL DEFAULT 0,
+    IsGift        BOOLEAN       NOT NULL DEFAULT 0,
     KEY (MRowID)
 );
 
@@ -86,7 +105,7 @@ BEGIN
         'IFNULL(v.CusItem, '''') AS CusItem, IFNULL(v.CusTruck, '''') AS CusTruck, ',
         '(SELECT IFNULL(SUM(d.OrglAmt), 0) FROM SM_tblDeliveryItem d WHERE d.MRowID = e.MRowID) AS OrglAmt, ',
         '(SELECT IFNULL(SUM(d.BaseAmt), 0) FROM SM_tblDeliveryItem d WHERE d.MRowID = e.MRowID) AS BaseAmt ',
-        'FROM GA_tblEntry e JOIN SM_tblDelivery s ON s.MRowID = e.MRowID LEFT JOIN GA_tblEntryDev v ON v.MRowID = e.MRowID ',
+        'FROM GA_tblEntry e JOIN SM_tblDelivery s ON s.MRowID = e.MRowID LEFT JOIN GA_tblEntryDev v ON v.MRowID = e.MRowID AND v.SessionID = '''' ',
         'LEFT JOIN CL_tblObjectList o ON o.ObjectID = e.ObjectID ',
         'WHERE (e.TransID = ? OR ? NOT IN (SELECT t.TransID FROM AD_tblTransList t WHERE t.ModuleID = ''SM''))) G ',
         IFNULL(`Where`, ''), ' ORDER BY G.DocumentDate, G.DocumentID');
@@ -95,26 +114,35 @@ BEGIN
     DEALLOCATE PREPARE SM_stmt;
 END //
 
--- The note's lines with their order links and remarks and the item's name and units (IsTemp: none are staged yet, so none);
--- discounts and the lines' accounts are not kept apart yet: they come as 0 and empty.
+-- The note's lines with their order links and remarks and the item's name and units (IsTemp: those staged under the session
+-- given as MRowID in SM_tblDeliveryTmp).
 CREATE PROCEDURE SM_spDeliveryItem_Load(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN MRowID VARCHAR(20), IN IsTemp BOOLEAN)
 BEGIN
-    SELECT d.RowID, d.MRowID, IFNULL(b.SOMRowID, '') AS SOMRowID, IFNULL(b.SODRowID, '') AS SODRowID,
-           IFNULL(b.IRSRowID, '') AS IRSRowID, IFNULL(b.SIMRowID, '') AS SIMRowID, d.ItemID,
+    SELECT d.RowID, d.MRowID, d.SOMRowID, d.SODRowID, d.IRSRowID, d.SIMRowID, d.ItemID,
            IFNULL(i.ItemName1, '') AS ItemName1, IFNULL(i.ItemName1, '') AS CellHint, IFNULL(i.iItem, 0) AS iItem,
-           d.ColorID, d.SizeID, d.AbcID, d.LotID, '' AS LotNo, '' AS IdentityID, d.UMID, IFNULL(i.UMID1, '') AS UMID1,
+           d.ColorID, d.SizeID, d.AbcID, d.LotID, '' AS LotNo, d.IdentityID, d.UMID, IFNULL(i.UMID1, '') AS UMID1,
            IFNULL(i.UMID2, '') AS UMID2, IFNULL(i.UMID3, '') AS UMID3, IFNULL(i.Factor, 1) AS Factor,
            IFNULL(i.Factor1, 1) AS Factor1, IFNULL(i.Factor3, 1) AS Factor3,
            IFNULL(i.iDecUM, 0) AS iDecUM, IFNULL(i.iDecUM1, 0) AS iDecUM1, IFNULL(i.iDecUM2, 0) AS iDecUM2, IFNULL(i.iDecUM3, 0) AS iDecUM3, d.QtyUM, d.QtyUM1, d.QtyUM2, d.QtyUM3, d.UnitUM,
-           d.OrglAmt, d.BaseAmt, 0 AS PercentDis, 0 AS OrglAmtDis, 0 AS BaseAmtDis, d.OrglAmt AS OrglAmtBefVat,
-           d.BaseAmt AS BaseAmtBefVat, d.VatID, d.OrglAmtVat, d.BaseAmtVat, d.OrglAmt + d.OrglAmtVat AS OrglAmtAftVat,
-           d.BaseAmt + d.BaseAmtVat AS BaseAmtAftVat, d.StoreID, d.LocalID, '' AS IvmAcctID, '' AS OffAcctID, '' AS SaleAcctID,
-           '' AS DisAcctID, '' AS ProjID, '' AS SignalID, '' AS FrameID, 0 AS iLocked, 0 AS IsScale, 0 AS CostUM1, 0 AS CostUM2, 0 AS CostAmt,
-           IFNULL(b.Remark1, '') AS Remark1, IFNULL(b.Remark2, '') AS Remark2, IFNULL(b.Label, '') AS Label, d.iRow
-      FROM SM_tblDeliveryItem d
-      LEFT JOIN SM_tblDeliverySub b ON b.RowID = d.RowID
+           d.OrglAmt, d.BaseAmt, d.PercentDis, d.OrglAmtDis, d.BaseAmtDis, d.OrglAmtBefVat, d.BaseAmtBefVat, d.VatID, d.OrglAmtVat,
+           d.BaseAmtVat, d.OrglAmtBefVat + d.OrglAmtVat AS OrglAmtAftVat, d.BaseAmtBefVat + d.BaseAmtVat AS BaseAmtAftVat, d.StoreID,
+           d.LocalID, d.IvmAcctID, d.OffAcctID, d.SaleAcctID, d.DisAcctID, d.ProjID, d.SignalID, '' AS FrameID, 0 AS iLocked,
+           d.IsScale, d.IsFixed, d.IsGift, d.RdRowID, d.CostUM1, d.CostUM2, d.CostAmt, d.Remark1, d.Remark2, d.Label, d.iRow
+      FROM (SELECT t.RowID, t.MRowID, t.SOMRowID, t.SODRowID, t.IRSRowID, t.SIMRowID, t.ItemID, t.ColorID, t.SizeID, t.AbcID, t.LotID,
+                   t.IdentityID, t.UMID, t.QtyUM, t.QtyUM1, t.QtyUM2, t.QtyUM3, t.UnitUM, t.OrglAmt, t.BaseAmt, t.PercentDis, t.OrglAmtDis,
+                   t.BaseAmtDis, t.OrglAmtBefVat, t.BaseAmtBefVat, t.VatID, t.OrglAmtVat, t.BaseAmtVat, t.StoreID, t.LocalID, t.IvmAcctID,
+                   t.OffAcctID, t.SaleAcctID, t.DisAcctID, t.ProjID, t.SignalID, t.IsScale, t.IsFixed, t.IsGift, t.RdRowID, t.CostUM1,
+                   t.CostUM2, t.CostAmt, t.Remark1, t.Remark2, t.Label, t.iRow
+              FROM SM_tblDeliveryTmp t WHERE IsTemp AND t.SessionID = MRowID
+            UNION ALL
+            SELECT o.RowID, o.MRowID, IFNULL(b.SOMRowID, ''), IFNULL(b.SODRowID, ''), IFNULL(b.IRSRowID, ''), IFNULL(b.SIMRowID, ''), o.ItemID,
+                   o.ColorID, o.SizeID, o.AbcID, o.LotID, o.IdentityID, o.UMID, o.QtyUM, o.QtyUM1, o.QtyUM2, o.QtyUM3, o.UnitUM, o.OrglAmt,
+                   o.BaseAmt, o.PercentDis, o.OrglAmtDis, o.BaseAmtDis, o.OrglAmtBefVat, o.BaseAmtBefVat, o.VatID, o.OrglAmtVat, o.BaseAmtVat,
+                   o.StoreID, o.LocalID, o.IvmAcctID, o.OffAcctID, o.SaleAcctID, o.DisAcctID, o.ProjID, o.SignalID, o.IsScale, o.IsFixed,
+                   o.IsGift, o.RdRowID, o.CostUM1, o.CostUM2, o.CostAmt, IFNULL(b.Remark1, ''), IFNULL(b.Remark2, ''), IFNULL(b.Label, ''), o.iRow
+              FROM SM_tblDeliveryItem o LEFT JOIN SM_tblDeliverySub b ON b.RowID = o.RowID
+             WHERE NOT IsTemp AND o.MRowID = MRowID) d
       LEFT JOIN CL_tblItemList i ON i.ItemID = d.ItemID
-     WHERE d.MRowID = MRowID AND NOT IsTemp
      ORDER BY d.iRow;
 END //
 
