@@ -75,6 +75,7 @@ CREATE TABLE CL_tblObjectList (
     Address1       VARCHAR(500) NOT NULL DEFAULT '',
     Address2       VARCHAR(500) NOT NULL DEFAULT '',
     TaxCode        VARCHAR(50) NOT NULL DEFAULT '',
+    IDNumber       VARCHAR(50) NOT NULL DEFAULT '',  -- the customer's identity card number, which the sales note's invoice takes (SM_frmDelivery)
     Tel            VARCHAR(50) NOT NULL DEFAULT '',
     Fax            VARCHAR(50) NOT NULL DEFAULT '',
     Email          VARCHAR(100) NOT NULL DEFAULT '',

@@ -1,0 +1,244 @@
+Imports DevExpress.XtraGrid.Views.Grid
+' SM's screens as the user drives them: the price sheets (SPR, SPS, SPM), the discount and commission policies (SDM, SPC), the
+' selling costs worked out from a policy (SRC), the delivery note (SI), the master plan (SM) and the invoice (SV).
+<Collection("Program")>
+Public Class SMTests
+    Private Const Item = "T7SI", Customer = "T7SK", Staff = "T7SN", Pay = "T7ST"
+
+    Private Shared Sub Exec(sql As String)
+        With JS_SVR
+            .SqlCmdType = CommandType.Text
+            .SqlText = sql
+            .SqlParaClear()
+            .ExecNonTrans()
+        End With
+    End Sub
+
+    Private Shared Function Rows(sql As String) As String()
+        With JS_SVR
+            .SqlCmdType = CommandType.Text
+            .SqlText = sql
+            .SqlParaClear()
+            Return .ReturnDataTable().Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray()
+        End With
+    End Function
+
+    Private Shared Sub Invoke(target As Object, method As String, ParamArray args As Object())
+        target.GetType().GetMethod(method, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic).Invoke(target, args)
+    End Sub
+
+    ' A customer, a salesman, a payment term, an item in unit CAI; the test's sheets, policies, costs and notes removed.
+    Private Shared Sub Clear()
+        Exec("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, IsCustomer, IsEmployee, PaymentID, OrglID) VALUES ('" & Customer & "', 'Khách thử', 1, 0, '" & Pay & "', 'VND'), ('" & Staff & "', 'Nhân viên thử', 0, 1, '', 'VND')")
+        Exec("INSERT IGNORE INTO CL_tblPaymentList (PaymentID, PaymentName1) VALUES ('" & Pay & "', 'Tiền mặt thử')")
+        Exec("INSERT IGNORE INTO CL_tblForgList (ForgID, ForgName, FixedRate) VALUES ('VND', 'Đồng', 1)")
+        Exec("INSERT IGNORE INTO CL_tblItemUM (UMID, UMName1) VALUES ('CAI', 'Cái')")
+        Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1, UMID, UMID1, Factor, Factor1, iItem) VALUES ('" & Item & "', 'Hàng thử', 'CAI', 'CAI', 1, 1, 1)")
+        For Each t In {"PriceRange", "PriceStd", "PriceMatrix", "MatrixDis", "MatrixCom"}
+            Exec("DELETE FROM SM_tbl" & t & "Item WHERE MRowID IN (SELECT MRowID FROM SM_tbl" & t & " WHERE Memo1 LIKE 'T7%')")
+            Exec("DELETE FROM SM_tbl" & t & " WHERE Memo1 LIKE 'T7%'")
+        Next
+        Exec("DELETE FROM SM_tblResultCom WHERE Memo1 LIKE 'T7%'")
+        Exec("DELETE FROM SM_tblDeliveryTmp WHERE SessionID LIKE 'T7S%'")
+        For Each t In {"SM_tblDeliveryItem", "SM_tblDeliverySub", "SM_tblDelivery", "GA_tblEntry"}
+            Exec("DELETE FROM " & t & " WHERE MRowID IN (SELECT e.MRowID FROM (SELECT MRowID FROM GA_tblEntry WHERE ObjectID = '" & Customer & "') e)")
+        Next
+        JS_dtObject = Nothing : JS_dtItem = Nothing : JS_dtOrgl = Nothing : JS_dtUnit = Nothing
+    End Sub
+
+    Private Shared Sub Save(screen As Form)
+        Using Session.Answer(DialogResult.Cancel)
+            Session.Press(screen, "btnSave")
+        End Using
+    End Sub
+
+    ' Shows the document page of the screen's row whose field is value, as a double-click on the list does.
+    Private Shared Sub Pick(screen As Form, field As String, value As String)
+        Dim list = Session.Find(Of GridView)(screen, "dgvList")
+        list.FocusedRowHandle = Enumerable.Range(0, list.RowCount).Single(Function(i) CStr(list.GetRowCellValue(i, field)) = value)
+        Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabList")
+        tabs.SelectedTabPage = Session.Find(Of DevExpress.XtraTab.XtraTabPage)(screen, "pageDoc")
+        Application.DoEvents()
+    End Sub
+
+    ' Fills the first line of a grid of the screen, as the user clicks into it and types.
+    Private Shared Sub Line(screen As Form, grid As String, ParamArray cells As Object())
+        Dim view = Session.Find(Of GridView)(screen, grid)
+        Invoke(view, "OnClick", EventArgs.Empty)
+        For i = 0 To cells.Length - 1 Step 2
+            view.SetRowCellValue(0, CStr(cells(i)), cells(i + 1))
+        Next
+    End Sub
+
+    Private Shared Function Cell(screen As Form, grid As String, field As String) As String
+        Dim value = Session.Find(Of GridView)(screen, grid).GetRowCellValue(0, field)
+        Return If(TypeOf value Is Decimal, CDec(value).ToString("0.##"), CStr(value))
+    End Function
+
+    <Fact>
+    Public Sub PriceRange_SavesTheItemsLowestAndHighestPriceAndItComesBackOnReopen()
+        Clear()
+        Dim screen = Session.Open("SPR")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "txtRangeID", "T7R-1")
+        Session.Enter(screen, "txtMemo1", "T7 khung giá")
+        Line(screen, "dgvItem", "ItemID", Item, "UMID", "CAI", "UnitMin", 90D, "UnitMax", 120D)
+        Save(screen)
+        Dim reopened = Session.Open("SPR")
+        Pick(reopened, "RangeID", "T7R-1")
+        Assert.Equal(Item & " 90 120", Cell(reopened, "dgvItem", "ItemID") & " " & Cell(reopened, "dgvItem", "UnitMin") & " " & Cell(reopened, "dgvItem", "UnitMax"))
+    End Sub
+
+    <Fact>
+    Public Sub PriceStd_SavesTheItemsPriceAndItComesBackOnReopen()
+        Clear()
+        Dim screen = Session.Open("SPS")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "txtMemo1", "T7 giá chuẩn")
+        Line(screen, "dgvItem", "ItemID", Item, "UMID", "CAI", "UnitUM", 105D)
+        Save(screen)
+        Dim reopened = Session.Open("SPS")
+        Pick(reopened, "Memo1", "T7 giá chuẩn")
+        Assert.Equal(Item & " 105", Cell(reopened, "dgvItem", "ItemID") & " " & Cell(reopened, "dgvItem", "UnitUM"))
+    End Sub
+
+    <Fact>
+    Public Sub PriceMatrix_SavesThePolicyWithItsItemAndCustomerAndItComesBackOnReopen()
+        Clear()
+        Dim screen = Session.Open("SPM")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "txtMatrixID", "T7M-1")
+        Session.Enter(screen, "txtMemo1", "T7 chính sách giá")
+        Line(screen, "dgvItem", "ItemID", Item, "UMID", "CAI", "QtyUM", 10D, "UnitUM", 95D)
+        Line(screen, "dgvObj", "ObjectID", Customer)
+        Save(screen)
+        Dim reopened = Session.Open("SPM")
+        Pick(reopened, "MatrixID", "T7M-1")
+        Assert.Equal(Item & " 10 95 " & Customer, Cell(reopened, "dgvItem", "ItemID") & " " & Cell(reopened, "dgvItem", "QtyUM") & " " & Cell(reopened, "dgvItem", "UnitUM") & " " & Cell(reopened, "dgvObj", "ObjectID"))
+    End Sub
+
+    <Fact>
+    Public Sub MatrixDis_SavesTheDiscountPolicyAndItComesBackOnReopen()
+        Clear()
+        Dim screen = Session.Open("SDM")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "txtMatrixID", "T7D-1")
+        Session.Enter(screen, "txtMemo1", "T7 chiết khấu")
+        Line(screen, "dgvItem", "ItemID", Item, "QtyUM1", 5D, "UnitDis1", 3D)
+        Save(screen)
+        Dim reopened = Session.Open("SDM")
+        Pick(reopened, "MatrixID", "T7D-1")
+        Assert.Equal(Item & " 5 3", Cell(reopened, "dgvItem", "ItemID") & " " & Cell(reopened, "dgvItem", "QtyUM1") & " " & Cell(reopened, "dgvItem", "UnitDis1"))
+    End Sub
+
+    <Fact>
+    Public Sub MatrixCom_SavesTheCommissionPolicyAndItComesBackOnReopen()
+        Clear()
+        Dim screen = Session.Open("SPC")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "txtMatrixID", "T7C-1")
+        Session.Enter(screen, "txtMemo1", "T7 hoa hồng")
+        Session.Enter(screen, "cmbApplyID", "M01")
+        Session.Enter(screen, "cmbCalcID", "C04")
+        Line(screen, "dgvItem", "ReceiverID", Staff, "ItemID", Item, "SaleCom", 5D)
+        Save(screen)
+        Dim reopened = Session.Open("SPC")
+        Pick(reopened, "MatrixID", "T7C-1")
+        Assert.Equal(Staff & " " & Item & " 5", Cell(reopened, "dgvItem", "ReceiverID") & " " & Cell(reopened, "dgvItem", "ItemID") & " " & Cell(reopened, "dgvItem", "SaleCom"))
+    End Sub
+
+    Private Shared Function Proc(name As String, ParamArray paras As Object()) As DataTable
+        With JS_SVR
+            .SqlCmdType = CommandType.StoredProcedure
+            .SqlText = name
+            .SqlParaClear()
+            For i = 0 To paras.Length - 1 Step 2
+                .SqlParaAdd("@" & CStr(paras(i)), paras(i + 1))
+            Next
+            Return .ReturnDataTable()
+        End With
+    End Function
+
+    ' A line staged for a note's save (SM_clsDelivery.ItemSave) with only the fields these rules read.
+    Private Shared Sub Stage(session As String, item As String, qty As Decimal, unit As Decimal, Optional soLine As String = "")
+        Dim paras As New List(Of Object) From {"SessionID", session, "RowID", "", "SODRowID", soLine, "ItemID", item, "UMID", "CAI", "QtyUM", qty, "QtyUM1", qty, "UnitUM", unit, "OrglAmt", qty * unit, "BaseAmt", qty * unit}
+        For Each f In {"MRowID", "SOMRowID", "IRSRowID", "SIMRowID", "ColorID", "SizeID", "AbcID", "LotID", "VatID", "StoreID", "LocalID", "IvmAcctID", "OffAcctID", "SaleAcctID", "DisAcctID", "ProjID", "SignalID", "IdentityID", "RdRowID", "Remark1", "Remark2", "Label"}
+            paras.AddRange({f, ""})
+        Next
+        For Each f In {"QtyUM2", "QtyUM3", "PercentDis", "OrglAmtDis", "BaseAmtDis", "OrglAmtBefVat", "BaseAmtBefVat", "OrglAmtVat", "BaseAmtVat", "CostUM1", "CostUM2", "CostAmt", "IsScale", "IsFixed", "IsGift", "iRow"}
+            paras.AddRange({f, 0})
+        Next
+        Proc("SM_spDeliveryTmp_Save", paras.ToArray())
+    End Sub
+
+    Private Shared Function SaveNote(session As String, id As String) As String
+        Return CStr(Proc("SM_spDelivery_Save", "MRowID", id, "DocumentID", "T7SI-1", "DocumentDate", Today, "EntryTime", Now, "Memo1", "T7 phiếu bán", "Memo2", "",
+                         "ObjectID", Customer, "BranchID", JS_BranchID, "TransID", "SI", "OrglID", "VND", "OrglRate", 1D, "iData", 1, "iApp", 3, "DebtDate", Today,
+                         "DebtObjID", Customer, "DebtAcctID", "", "PaymentID", Pay, "StaffID", Staff, "DeliverID", "", "VatAcctID", "", "CostAcctID", "", "ProjID", "",
+                         "JobID", "", "CostID", "", "IsST", False, "IsNoneVat", False, "IsVatCost", False, "DebtID", "", "CreatorID", JS_LoginID, "iSave", 2,
+                         "FixedID", "", "LenNo", 4, "IsFront", False, "IsAutoID", False, "SessionID", session).Rows(0)("MRowID"))
+    End Function
+
+    ' A note's save puts the lines staged under its session in place of its old ones and leaves the blank entry line out; the list
+    ' shows the note with its amount.
+    <Fact>
+    Public Sub Delivery_SaveReplacesTheNotesLinesWithTheStagedOnes()
+        Clear()
+        Stage("T7S1", Item, 4D, 100D)
+        Stage("T7S1", "", 0D, 0D)
+        Dim id = SaveNote("T7S1", "")
+        Stage("T7S2", Item, 3D, 100D)
+        SaveNote("T7S2", id)
+        Assert.Equal({Item & " 3 300"}, Rows("SELECT CONCAT(d.ItemID, ' ', ROUND(d.QtyUM), ' ', ROUND(d.BaseAmt)) FROM SM_tblDeliveryItem d WHERE d.MRowID = '" & id & "'"))
+        Dim note As New Welvotro.SM.SM_clsDelivery With {.Trans = New JS_clsTrans}
+        note.Trans.DataGet("SI")
+        note.ListLoad(" WHERE (G.MRowID='" & id & "')")
+        Assert.Equal(300D, CDec(note.ListPosition()("BaseAmt")))
+    End Sub
+
+    ' Delivering more of an order line than the order holds, counting the notes already saved, is listed; up to it is not.
+    <Fact>
+    Public Sub Delivery_LimitListsTheLinesOverTheOrder()
+        Clear()
+        Exec("DELETE FROM SM_tblOrderItem WHERE RowID = 'T7SOL'")
+        Exec("DELETE FROM SM_tblOrder WHERE MRowID = 'T7SO'")
+        Exec("INSERT INTO SM_tblOrder (MRowID, OrderID, ObjectID) VALUES ('T7SO', 'T7SO-1', '" & Customer & "')")
+        Exec("INSERT INTO SM_tblOrderItem (RowID, MRowID, ItemID, UMID, QtyUM) VALUES ('T7SOL', 'T7SO', '" & Item & "', 'CAI', 10)")
+        Stage("T7S3", Item, 6D, 100D, "T7SOL")
+        SaveNote("T7S3", "")
+        Stage("T7S4", Item, 4D, 100D, "T7SOL")
+        Assert.Equal(0, Proc("SM_spDeliveryItem_LimitSO", "SessionID", "T7S4", "MRowID", "").Rows.Count)
+        Stage("T7S5", Item, 5D, 100D, "T7SOL")
+        Assert.Equal({"11"}, Proc("SM_spDeliveryItem_LimitSO", "SessionID", "T7S5", "MRowID", "").Rows.Cast(Of DataRow).Select(Function(r) CDec(r("QtyUM")).ToString("0")).ToArray())
+    End Sub
+
+    ' A staged price under the range's lowest or over its highest is listed; one inside it is not, nor one of another currency's range.
+    <Fact>
+    Public Sub PriceRange_ListsTheStagedPricesOutsideTheRange()
+        Clear()
+        Exec("INSERT INTO SM_tblPriceRange (MRowID, RangeID, OrglID, Date1, Date2, Memo1, iApp) VALUES ('T7PR', 'T7R-2', 'VND', CURDATE(), CURDATE(), 'T7 khung', 3)")
+        Exec("INSERT INTO SM_tblPriceRangeItem (MRowID, ItemID, UMID, UnitMin, UnitMax) VALUES ('T7PR', '" & Item & "', 'CAI', 90, 120)")
+        Stage("T7S6", Item, 1D, 80D)
+        Stage("T7S6", Item, 1D, 100D)
+        Stage("T7S6", Item, 1D, 130D)
+        Dim flagged = Proc("SM_spPriceRange_Set", "SessionID", "T7S6", "TransID", "SI", "SellDate", Today, "BranchID", JS_BranchID, "OrglID", "VND")
+        Assert.Equal({"130", "80"}, flagged.Rows.Cast(Of DataRow).Select(Function(r) CDec(r("UnitUM")).ToString("0")).OrderBy(Function(x) x).ToArray())
+        Assert.Equal(0, Proc("SM_spPriceRange_Set", "SessionID", "T7S6", "TransID", "SI", "SellDate", Today, "BranchID", JS_BranchID, "OrglID", "USD").Rows.Count)
+    End Sub
+
+    ' The selling cost screen works out the receiver's commission on the period's notes once their sales reach the policy line's value.
+    <Fact>
+    Public Sub ResultCom_CalcPaysTheCommissionOnceTheSalesReachTheValue()
+        Clear()
+        Stage("T7S7", Item, 4D, 100D)
+        SaveNote("T7S7", "")
+        Exec("INSERT INTO SM_tblMatrixCom (MRowID, MatrixID, CalcID, Date1, Date2, Memo1, iApp) VALUES ('T7MC', 'T7C-2', 'C04', CURDATE(), CURDATE(), 'T7 hoa hồng', 3)")
+        Exec("INSERT INTO SM_tblMatrixComItem (MRowID, ReceiverID, ItemID, SaleValue, SaleCom) VALUES ('T7MC', '" & Staff & "', '" & Item & "', 400, 5), ('T7MC', '" & Customer & "', '" & Item & "', 500, 5)")
+        Dim cost As New Welvotro.SM.SM_clsResultCom
+        cost.ListLoad(" WHERE (G.MRowID='none')")
+        Dim row = cost.ListAdd()
+        row("BranchID") = JS_BranchID : row("MComID") = "T7MC"
+        cost.ItemCalc()
+        Assert.Equal({Staff & " 400 20"}, cost.ItemData.Rows.Cast(Of DataRow).Select(Function(r) r("ReceiverID") & " " & CDec(r("SaleAmt")).ToString("0") & " " & CDec(r("ComAmt")).ToString("0")).ToArray())
+    End Sub
+End Class
