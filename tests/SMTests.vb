@@ -34,6 +34,7 @@ Public Class SMTests
         Exec("INSERT IGNORE INTO CL_tblForgList (ForgID, ForgName, FixedRate) VALUES ('VND', 'Đồng', 1)")
         Exec("INSERT IGNORE INTO CL_tblItemUM (UMID, UMName1) VALUES ('CAI', 'Cái')")
         Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1, UMID, UMID1, Factor, Factor1, iItem) VALUES ('" & Item & "', 'Hàng thử', 'CAI', 'CAI', 1, 1, 1)")
+        Exec("DELETE FROM SM_tblPriceMatrixObj WHERE MRowID LIKE 'T7PM%'")
         For Each t In {"PriceRange", "PriceStd", "PriceMatrix", "MatrixDis", "MatrixCom"}
             Exec("DELETE FROM SM_tbl" & t & "Item WHERE MRowID IN (SELECT MRowID FROM SM_tbl" & t & " WHERE Memo1 LIKE 'T7%')")
             Exec("DELETE FROM SM_tbl" & t & " WHERE Memo1 LIKE 'T7%'")
@@ -240,5 +241,22 @@ Public Class SMTests
         row("BranchID") = JS_BranchID : row("MComID") = "T7MC"
         cost.ItemCalc()
         Assert.Equal({Staff & " 400 20"}, cost.ItemData.Rows.Cast(Of DataRow).Select(Function(r) r("ReceiverID") & " " & CDec(r("SaleAmt")).ToString("0") & " " & CDec(r("ComAmt")).ToString("0")).ToArray())
+    End Sub
+    ' The note's price button: of the policies that apply to the customer (those listing it or no one) the price from the largest
+    ' quantity the line reaches; the policy listing another customer only is passed over.
+    <Fact>
+    Public Sub PriceMatrix_PricesTheNotesLinesFromTheQuantityReached()
+        Clear()
+        Exec("INSERT INTO SM_tblPriceMatrix (MRowID, MatrixID, OrglID, Date1, Date2, Memo1, iApp) VALUES ('T7PM1', 'T7M-2', 'VND', CURDATE(), CURDATE(), 'T7 giá', 3), ('T7PM2', 'T7M-3', 'VND', CURDATE(), CURDATE(), 'T7 giá khác', 3)")
+        Exec("INSERT INTO SM_tblPriceMatrixItem (MRowID, ItemID, UMID, QtyUM, UnitUM) VALUES ('T7PM1', '" & Item & "', 'CAI', 0, 100), ('T7PM1', '" & Item & "', 'CAI', 10, 90), ('T7PM2', '" & Item & "', 'CAI', 0, 50)")
+        Exec("INSERT INTO SM_tblPriceMatrixObj (MRowID, ObjectID) VALUES ('T7PM2', '" & Staff & "')")
+        Stage("T7S8", Item, 1D, 1D)
+        Dim note As New Welvotro.SM.SM_clsDelivery With {.Trans = New JS_clsTrans, .SessionID = "T7S9"}
+        note.Trans.DataGet("SI")
+        note.ListLoad(" WHERE (G.MRowID='" & SaveNote("T7S8", "") & "')")
+        Stage("T7S9", Item, 12D, 1D)
+        Stage("T7S9", Item, 2D, 1D)
+        note.SPM_Load()
+        Assert.Equal({"12 90 1080", "2 100 200"}, note.ItemData.Rows.Cast(Of DataRow).Select(Function(r) CDec(r("QtyUM")).ToString("0") & " " & CDec(r("UnitUM")).ToString("0") & " " & CDec(r("OrglAmt")).ToString("0")).OrderBy(Function(x) x).ToArray())
     End Sub
 End Class

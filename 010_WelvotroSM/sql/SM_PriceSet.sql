@@ -1,0 +1,92 @@
+-- The price policies (SPM) applied to the lines a quotation, an order or a note stages under its session (SM_clsQuote, SM_clsOrder,
+-- SM_clsDelivery .ItemSPM), and an order line's delivery dates set from another screen (SM_Mod, MM_clsMasterSche).
+
+DELIMITER //
+
+-- The policy unit price of an item on vDate (0 when no policy prices it): of the approved, open policies of the currency for the
+-- branch (or not kept to one) whose dates hold vDate and that list the customer or no customer, the price for the line's colour, size
+-- and unit (a blank colour or size on the policy fits any) from the largest "quantity from" the line reaches; the more specific and
+-- the later policy first.
+CREATE FUNCTION SM_fnPriceMatrix(vDate DATE, vBranchID VARCHAR(10), vOrglID VARCHAR(10), vObjectID VARCHAR(50), vItemID VARCHAR(50),
+    vColorID VARCHAR(25), vSizeID VARCHAR(25), vUMID VARCHAR(50), vQty DECIMAL(18,4)) RETURNS DECIMAL(18,4)
+READS SQL DATA
+BEGIN
+    RETURN IFNULL((SELECT i.UnitUM FROM SM_tblPriceMatrix p JOIN SM_tblPriceMatrixItem i ON i.MRowID = p.MRowID
+         WHERE p.iApp >= 3 AND p.iClosed = 0 AND vDate BETWEEN p.Date1 AND p.Date2 AND p.OrglID = IFNULL(vOrglID, 'VND')
+           AND (p.BranchID = IFNULL(vBranchID, '') OR NOT p.IsBranch)
+           AND (EXISTS (SELECT 1 FROM SM_tblPriceMatrixObj o WHERE o.MRowID = p.MRowID AND o.ObjectID = vObjectID)
+                OR NOT EXISTS (SELECT 1 FROM SM_tblPriceMatrixObj o WHERE o.MRowID = p.MRowID))
+           AND i.ItemID = vItemID AND i.ColorID IN ('', IFNULL(vColorID, '')) AND i.SizeID IN ('', IFNULL(vSizeID, ''))
+           AND i.UMID IN ('', IFNULL(vUMID, '')) AND i.QtyUM <= IFNULL(vQty, 0)
+         ORDER BY (i.ColorID <> '') + (i.SizeID <> '') DESC, i.QtyUM DESC, p.Date1 DESC, i.RowID DESC LIMIT 1), 0);
+END //
+
+-- The staged lines that a policy prices take its price; their amounts follow (the base amount at the line's own rate); a line no
+-- policy prices keeps its own. Returns the staged lines as the screen's _Load does.
+CREATE PROCEDURE SM_spDeliveryItem_SPM(IN SessionID VARCHAR(20), IN TransID VARCHAR(10), IN `Date` DATE, IN BranchID VARCHAR(10),
+    IN OrglID VARCHAR(10), IN ObjectID VARCHAR(50))
+BEGIN
+    UPDATE SM_tblDeliveryTmp t
+       JOIN (SELECT x.RowID, SM_fnPriceMatrix(`Date`, BranchID, OrglID, ObjectID, x.ItemID, x.ColorID, x.SizeID, x.UMID, x.QtyUM) AS Unit,
+                    IF(x.OrglAmt = 0, 1, x.BaseAmt / x.OrglAmt) AS Rate
+               FROM SM_tblDeliveryTmp x WHERE x.SessionID = SessionID) p ON p.RowID = t.RowID
+       SET t.UnitUM = p.Unit, t.OrglAmt = ROUND(t.QtyUM * p.Unit, 2), t.BaseAmt = ROUND(t.QtyUM * p.Unit * p.Rate, 0),
+           t.OrglAmtBefVat = ROUND(t.QtyUM * p.Unit, 2) - t.OrglAmtDis, t.BaseAmtBefVat = ROUND(t.QtyUM * p.Unit * p.Rate, 0) - t.BaseAmtDis
+     WHERE t.SessionID = SessionID AND p.Unit > 0;
+    CALL SM_spDeliveryItem_Load('', TransID, SessionID, TRUE);
+END //
+
+CREATE PROCEDURE SM_spOrderItem_SPM(IN SessionID VARCHAR(20), IN `Date` DATE, IN BranchID VARCHAR(10), IN OrglID VARCHAR(10),
+    IN ObjectID VARCHAR(50))
+BEGIN
+    UPDATE SM_tblOrderTmp t
+       JOIN (SELECT x.RowID, SM_fnPriceMatrix(`Date`, BranchID, OrglID, ObjectID, x.ItemID, x.ColorID, x.SizeID, x.UMID, x.QtyUM) AS Unit,
+                    IF(x.OrglAmt = 0, 1, x.BaseAmt / x.OrglAmt) AS Rate
+               FROM SM_tblOrderTmp x WHERE x.SessionID = SessionID) p ON p.RowID = t.RowID
+       SET t.UnitUM = p.Unit, t.OrglAmt = ROUND(t.QtyUM * p.Unit, 2), t.BaseAmt = ROUND(t.QtyUM * p.Unit * p.Rate, 0),
+           t.OrglAmtBefVat = ROUND(t.QtyUM * p.Unit, 2) - t.OrglAmtDis, t.BaseAmtBefVat = ROUND(t.QtyUM * p.Unit * p.Rate, 0) - t.BaseAmtDis
+     WHERE t.SessionID = SessionID AND p.Unit > 0;
+    CALL SM_spOrderItem_Load('', SessionID, TRUE);
+END //
+
+CREATE PROCEDURE SM_spQuoteItem_SPM(IN SessionID VARCHAR(20), IN `Date` DATE, IN BranchID VARCHAR(10), IN OrglID VARCHAR(10),
+    IN ObjectID VARCHAR(50))
+BEGIN
+    UPDATE SM_tblQuoteTmp t
+       JOIN (SELECT x.RowID, SM_fnPriceMatrix(`Date`, BranchID, OrglID, ObjectID, x.ItemID, x.ColorID, x.SizeID, x.UMID, x.QtyUM) AS Unit,
+                    IF(x.OrglAmt = 0, 1, x.BaseAmt / x.OrglAmt) AS Rate
+               FROM SM_tblQuoteTmp x WHERE x.SessionID = SessionID) p ON p.RowID = t.RowID
+       SET t.UnitUM = p.Unit, t.OrglAmt = ROUND(t.QtyUM * p.Unit, 2), t.BaseAmt = ROUND(t.QtyUM * p.Unit * p.Rate, 0),
+           t.OrglAmtBefVat = ROUND(t.QtyUM * p.Unit, 2) - t.OrglAmtDis, t.BaseAmtBefVat = ROUND(t.QtyUM * p.Unit * p.Rate, 0) - t.BaseAmtDis
+     WHERE t.SessionID = SessionID AND p.Unit > 0;
+    CALL SM_spQuoteItem_Load('', SessionID, TRUE);
+END //
+
+-- An order line's delivery and latest dates.
+CREATE PROCEDURE SM_spOrderItem_Date(IN RowID VARCHAR(20), IN DevDate DATETIME, IN LtdDate DATETIME, IN UserID VARCHAR(20))
+BEGIN
+    UPDATE SM_tblOrderItem d SET d.DevDate = DevDate, d.LtdDate = LtdDate WHERE d.RowID = RowID;
+END //
+
+DELIMITER ;
+
+DELIMITER //
+
+-- The header a note takes from the document it is made from (SM_clsDelivery.ListInfo): the sales order SOID, or else the delivery
+-- note SIID (a return's), with the customer, debt, staff, payment, currency and delivery fields. RSID (a reservation) is kept by no
+-- screen here, so it gives nothing.
+CREATE PROCEDURE SM_spDelivery_Info(IN SOID VARCHAR(50), IN RSID VARCHAR(50), IN SIID VARCHAR(50))
+BEGIN
+    SELECT o.ObjectID, o.DebtObjID, o.StaffID, o.DeliverID, o.PaymentID, o.OrglID, o.OrglRate, '' AS DevTruckID, o.DevAddrID, o.DevRemark,
+           o.DevShipper, o.DevReceiver, o.DevDriver, o.DevAddr, o.DevTel, FALSE AS IsNoneVat, FALSE AS IsVatCost, o.Memo1, o.Memo2
+      FROM SM_tblOrder o WHERE IFNULL(SOID, '') <> '' AND o.OrderID = SOID
+    UNION ALL
+    SELECT e.ObjectID, s.DebtObjID, s.StaffID, s.DeliverID, s.PaymentID, e.OrglID, e.OrglRate, IFNULL(v.DevTruckID, ''), IFNULL(v.DevAddrID, ''),
+           IFNULL(v.DevRemark, ''), IFNULL(v.DevShipper, ''), IFNULL(v.DevReceiver, ''), IFNULL(v.DevDriver, ''), IFNULL(v.DevAddr, ''),
+           IFNULL(v.DevTel, ''), s.IsNoneVat, s.IsVatCost, e.Memo1, e.Memo2
+      FROM GA_tblEntry e JOIN SM_tblDelivery s ON s.MRowID = e.MRowID
+      LEFT JOIN GA_tblEntryDev v ON v.MRowID = e.MRowID AND v.SessionID = ''
+     WHERE IFNULL(SOID, '') = '' AND IFNULL(SIID, '') <> '' AND e.DocumentID = SIID AND e.TransID = 'SI';
+END //
+
+DELIMITER ;
