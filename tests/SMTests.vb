@@ -197,16 +197,21 @@ Public Class SMTests
         Assert.Equal(300D, CDec(note.ListPosition()("BaseAmt")))
     End Sub
 
-    ' Delivering more of an order line than the order holds, counting the notes already saved, is listed; up to it is not.
-    <Fact>
-    Public Sub Delivery_LimitListsTheLinesOverTheOrder()
+    ' An order T7SO-1 of 10 of the item, 6 of which a saved note delivers.
+    Private Shared Sub OrderSixDelivered()
         Clear()
         Exec("DELETE FROM SM_tblOrderItem WHERE RowID = 'T7SOL'")
         Exec("DELETE FROM SM_tblOrder WHERE MRowID = 'T7SO'")
         Exec("INSERT INTO SM_tblOrder (MRowID, OrderID, ObjectID) VALUES ('T7SO', 'T7SO-1', '" & Customer & "')")
-        Exec("INSERT INTO SM_tblOrderItem (RowID, MRowID, ItemID, UMID, QtyUM) VALUES ('T7SOL', 'T7SO', '" & Item & "', 'CAI', 10)")
+        Exec("INSERT INTO SM_tblOrderItem (RowID, MRowID, ItemID, UMID, QtyUM, UnitUM) VALUES ('T7SOL', 'T7SO', '" & Item & "', 'CAI', 10, 100)")
         Stage("T7S3", Item, 6D, 100D, "T7SOL")
         SaveNote("T7S3", "")
+    End Sub
+
+    ' Delivering more of an order line than the order holds, counting the notes already saved, is listed; up to it is not.
+    <Fact>
+    Public Sub Delivery_LimitListsTheLinesOverTheOrder()
+        OrderSixDelivered()
         Stage("T7S4", Item, 4D, 100D, "T7SOL")
         Assert.Equal(0, Proc("SM_spDeliveryItem_LimitSO", "SessionID", "T7S4", "MRowID", "").Rows.Count)
         Stage("T7S5", Item, 5D, 100D, "T7SOL")
@@ -258,5 +263,14 @@ Public Class SMTests
         Stage("T7S9", Item, 2D, 1D)
         note.SPM_Load()
         Assert.Equal({"12 90 1080", "2 100 200"}, note.ItemData.Rows.Cast(Of DataRow).Select(Function(r) CDec(r("QtyUM")).ToString("0") & " " & CDec(r("UnitUM")).ToString("0") & " " & CDec(r("OrglAmt")).ToString("0")).OrderBy(Function(x) x).ToArray())
+    End Sub
+    ' A note picking the order is offered what is left of its line, priced as on the order.
+    <Fact>
+    Public Sub Delivery_PickingAnOrderOffersWhatIsLeftToDeliver()
+        OrderSixDelivered()
+        Exec("DELETE FROM CZ_tblSelectedList WHERE SessionID = 'T7S10'")
+        Exec("INSERT INTO CZ_tblSelectedList (SessionID, UserID, MenuID, MRowID) VALUES ('T7S10', 'ADMIN', 'SO', 'T7SO')")
+        Dim picked = Proc("SM_spDeliveryItem_GSO", "SessionID", "T7S10", "TransID", "SI", "IsLoad", False)
+        Assert.Equal({"T7SO-1 4 400"}, picked.Rows.Cast(Of DataRow).Select(Function(r) r("SOID") & " " & CDec(r("QtyUM")).ToString("0") & " " & CDec(r("OrglAmt")).ToString("0")).ToArray())
     End Sub
 End Class

@@ -90,3 +90,60 @@ BEGIN
 END //
 
 DELIMITER ;
+
+DELIMITER //
+
+-- The order lines a note may take (SM_frmDeliveryGSO, SM_clsDelivery.ItemSO_Get), with what is left to deliver of each (its quantity
+-- less the saved notes' lines that carry it): IsLoad 0, every line of the orders picked under SessionID (CZ_tblSelectedList); IsLoad
+-- 1, the lines ticked under SessionID (CZ_tblItemList mRowID/dRowID) as new note lines, priced as on the order.
+CREATE PROCEDURE SM_spDeliveryItem_GSO(IN SessionID VARCHAR(20), IN TransID VARCHAR(10), IN IsLoad BOOLEAN)
+BEGIN
+    SELECT LEFT(REPLACE(UUID(), '-', ''), 20) AS RowID, '' AS MRowID, o.MRowID AS SOMRowID, o.RowID AS SODRowID, s.OrderID AS SOID,
+           s.OrderDate AS SODate, '' AS IRSRowID, '' AS SIMRowID, o.ItemID, IFNULL(c.ItemName1, '') AS ItemName1,
+           IFNULL(c.ItemName1, '') AS CellHint, IFNULL(c.iItem, 0) AS iItem, o.ColorID, o.SizeID, o.AbcID, '' AS LotID, o.UMID,
+           IFNULL(c.UMID1, '') AS UMID1, IFNULL(c.UMID2, '') AS UMID2, IFNULL(c.UMID3, '') AS UMID3, IFNULL(c.Factor, 1) AS Factor,
+           IFNULL(c.Factor1, 1) AS Factor1, IFNULL(c.Factor3, 1) AS Factor3, o.QtyUM AS SOQtyUM, q.QtyLeft AS QtyUM,
+           IF(o.QtyUM = 0, 0, o.QtyUM1 * q.QtyLeft / o.QtyUM) AS QtyUM1, IF(o.QtyUM = 0, 0, o.QtyUM2 * q.QtyLeft / o.QtyUM) AS QtyUM2,
+           IF(o.QtyUM = 0, 0, o.QtyUM3 * q.QtyLeft / o.QtyUM) AS QtyUM3, o.UnitUM,
+           ROUND(o.UnitUM * q.QtyLeft, 2) AS OrglAmt, ROUND(o.UnitUM * q.QtyLeft * s.OrglRate, 0) AS BaseAmt, o.PercentDis,
+           0 AS OrglAmtDis, 0 AS BaseAmtDis, ROUND(o.UnitUM * q.QtyLeft, 2) AS OrglAmtBefVat, ROUND(o.UnitUM * q.QtyLeft * s.OrglRate, 0) AS BaseAmtBefVat,
+           o.VatID, 0 AS OrglAmtVat, 0 AS BaseAmtVat, IF(o.StoreID = '', IFNULL(c.StoreID, ''), o.StoreID) AS StoreID, '' AS LocalID,
+           IFNULL(c.IvmAcctID, '') AS IvmAcctID, IFNULL(c.OffAcctID, '') AS OffAcctID, IFNULL(c.SaleAcctID, '') AS SaleAcctID,
+           o.Remark1, o.Remark2, o.Label, 0 AS iRow
+      FROM SM_tblOrderItem o JOIN SM_tblOrder s ON s.MRowID = o.MRowID LEFT JOIN CL_tblItemList c ON c.ItemID = o.ItemID
+      JOIN (SELECT x.RowID, x.QtyUM - IFNULL((SELECT SUM(d.QtyUM) FROM SM_tblDeliverySub b JOIN SM_tblDeliveryItem d ON d.RowID = b.RowID
+                                               WHERE b.SODRowID = x.RowID), 0) AS QtyLeft FROM SM_tblOrderItem x) q ON q.RowID = o.RowID
+     WHERE IF(IFNULL(IsLoad, 0),
+              EXISTS (SELECT 1 FROM CZ_tblItemList t WHERE t.SessionID = SessionID AND t.mRowID = o.MRowID AND t.dRowID = o.RowID),
+              EXISTS (SELECT 1 FROM CZ_tblSelectedList l WHERE l.SessionID = SessionID AND l.MRowID = o.MRowID) AND q.QtyLeft > 0)
+     ORDER BY s.OrderDate, s.OrderID, o.iRow;
+END //
+
+-- The delivery note lines a return may take (SM_frmReturn), with what is left to return of each (its quantity less the saved returns'
+-- lines that carry it): IsLoad 0, every line of the notes picked under SessionID; IsLoad 1, the lines ticked under SessionID.
+CREATE PROCEDURE SM_spDeliveryItem_GSI(IN SessionID VARCHAR(20), IN IsLoad BOOLEAN)
+BEGIN
+    SELECT LEFT(REPLACE(UUID(), '-', ''), 20) AS RowID, '' AS MRowID, IFNULL(b.SOMRowID, '') AS SOMRowID, IFNULL(b.SODRowID, '') AS SODRowID,
+           d.MRowID AS SIMRowID, d.RowID AS SIDRowID, e.DocumentID AS SIID, e.DocumentDate AS SIDate, '' AS IRSRowID, d.ItemID,
+           IFNULL(c.ItemName1, '') AS ItemName1, IFNULL(c.ItemName1, '') AS CellHint, IFNULL(c.iItem, 0) AS iItem, d.ColorID, d.SizeID,
+           d.AbcID, d.LotID, d.UMID, IFNULL(c.UMID1, '') AS UMID1, IFNULL(c.UMID2, '') AS UMID2, IFNULL(c.UMID3, '') AS UMID3,
+           IFNULL(c.Factor, 1) AS Factor, IFNULL(c.Factor1, 1) AS Factor1, IFNULL(c.Factor3, 1) AS Factor3, d.QtyUM AS SIQtyUM,
+           q.QtyLeft AS QtyUM, IF(d.QtyUM = 0, 0, d.QtyUM1 * q.QtyLeft / d.QtyUM) AS QtyUM1, IF(d.QtyUM = 0, 0, d.QtyUM2 * q.QtyLeft / d.QtyUM) AS QtyUM2,
+           IF(d.QtyUM = 0, 0, d.QtyUM3 * q.QtyLeft / d.QtyUM) AS QtyUM3, d.UnitUM, ROUND(d.UnitUM * q.QtyLeft, 2) AS OrglAmt,
+           ROUND(d.UnitUM * q.QtyLeft * e.OrglRate, 0) AS BaseAmt, 0 AS PercentDis, 0 AS OrglAmtDis, 0 AS BaseAmtDis,
+           ROUND(d.UnitUM * q.QtyLeft, 2) AS OrglAmtBefVat, ROUND(d.UnitUM * q.QtyLeft * e.OrglRate, 0) AS BaseAmtBefVat, d.VatID,
+           0 AS OrglAmtVat, 0 AS BaseAmtVat, d.StoreID, d.LocalID, d.IvmAcctID, d.OffAcctID, d.SaleAcctID, d.DisAcctID, d.ProjID,
+           d.CostUM1, d.CostUM2, IFNULL(b.Remark1, '') AS Remark1, IFNULL(b.Remark2, '') AS Remark2, 0 AS iRow
+      FROM SM_tblDeliveryItem d JOIN GA_tblEntry e ON e.MRowID = d.MRowID AND e.TransID = 'SI'
+      LEFT JOIN SM_tblDeliverySub b ON b.RowID = d.RowID LEFT JOIN CL_tblItemList c ON c.ItemID = d.ItemID
+      JOIN (SELECT x.RowID, x.QtyUM - IFNULL((SELECT SUM(r.QtyUM) FROM SM_tblDeliverySub rb JOIN SM_tblDeliveryItem r ON r.RowID = rb.RowID
+                                               JOIN GA_tblEntry re ON re.MRowID = r.MRowID AND re.TransID = 'ST'
+                                              WHERE rb.SIMRowID = x.MRowID AND rb.SODRowID = IFNULL(xb.SODRowID, '') AND r.ItemID = x.ItemID), 0) AS QtyLeft
+              FROM SM_tblDeliveryItem x LEFT JOIN SM_tblDeliverySub xb ON xb.RowID = x.RowID) q ON q.RowID = d.RowID
+     WHERE IF(IFNULL(IsLoad, 0),
+              EXISTS (SELECT 1 FROM CZ_tblItemList t WHERE t.SessionID = SessionID AND t.mRowID = d.MRowID AND t.dRowID = d.RowID),
+              EXISTS (SELECT 1 FROM CZ_tblSelectedList l WHERE l.SessionID = SessionID AND l.MRowID = d.MRowID) AND q.QtyLeft > 0)
+     ORDER BY e.DocumentDate, e.DocumentID, d.iRow;
+END //
+
+DELIMITER ;
