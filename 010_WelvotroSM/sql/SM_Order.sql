@@ -30,6 +30,7 @@ CREATE TABLE SM_tblOrder (
     DevMobile    VARCHAR(100)     NOT NULL DEFAULT '',
     DevRemark    VARCHAR(500)     NOT NULL DEFAULT '',
     ContractNo   VARCHAR(100)     NOT NULL DEFAULT '',
+    ObjSignID    VARCHAR(20)      NOT NULL DEFAULT '',
     IsParent     BOOLEAN          NOT NULL DEFAULT 0,
     IsWO         BOOLEAN          NOT NULL DEFAULT 0,
     iSOType      TINYINT UNSIGNED NOT NULL DEFAULT 0,
@@ -135,7 +136,8 @@ DELIMITER //
 CREATE PROCEDURE SM_spOrder_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
     SET @SM_sql = CONCAT('SELECT S.* FROM (SELECT o.*, DATE_FORMAT(o.OrderDate, ''%Y/%m'') AS PeriodID, ',
-        'IFNULL(c.ObjectName1, '''') AS ObjectName1, IFNULL(c.NationID, '''') AS NationID, '''' AS SNSigner, ',
+        'IFNULL(c.ObjectName1, '''') AS ObjectName1, IFNULL(c.NationID, '''') AS NationID, ',
+        'IFNULL((SELECT g.SNSigner FROM CL_tblObjectSigner g WHERE g.RowID = o.ObjSignID), '''') AS SNSigner, ',
         '0 AS ProgrSO, 0 AS ProgrMP, 0 AS iColor, ',
         '(SELECT IFNULL(SUM(d.OrglAmt), 0) FROM SM_tblOrderItem d WHERE d.MRowID = o.MRowID) AS OrglAmt, ',
         '(SELECT IFNULL(SUM(d.BaseAmt), 0) FROM SM_tblOrderItem d WHERE d.MRowID = o.MRowID) AS BaseAmt ',

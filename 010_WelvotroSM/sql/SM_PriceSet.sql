@@ -147,3 +147,33 @@ BEGIN
 END //
 
 DELIMITER ;
+
+DELIMITER //
+
+-- An order's or a quotation's delivery address picked from the customer's addresses (DevAddrID: the receiver, address and phone come
+-- with it), or else its signer (ObjSignID, one of CL_tblObjectSigner's).
+CREATE PROCEDURE SM_spOrder_Set(IN MRowID VARCHAR(20), IN DevAddrID VARCHAR(50), IN ObjSignID VARCHAR(20))
+BEGIN
+    IF IFNULL(DevAddrID, '') <> '' THEN
+        UPDATE SM_tblOrder o LEFT JOIN CL_tblObjectAddr a ON a.MRowID = DevAddrID
+           SET o.DevAddrID = DevAddrID, o.DevReceiver = IFNULL(a.Name, o.DevReceiver), o.DevAddr = IFNULL(a.Addr, o.DevAddr),
+               o.DevTel = IFNULL(a.Tel, o.DevTel)
+         WHERE o.MRowID = MRowID;
+    ELSE
+        UPDATE SM_tblOrder o SET o.ObjSignID = IFNULL(ObjSignID, '') WHERE o.MRowID = MRowID;
+    END IF;
+END //
+
+CREATE PROCEDURE SM_spQuote_Set(IN MRowID VARCHAR(20), IN DevAddrID VARCHAR(50), IN ObjSignID VARCHAR(20))
+BEGIN
+    IF IFNULL(DevAddrID, '') <> '' THEN
+        UPDATE SM_tblQuote q LEFT JOIN CL_tblObjectAddr a ON a.MRowID = DevAddrID
+           SET q.DevAddrID = DevAddrID, q.DevReceiver = IFNULL(a.Name, q.DevReceiver), q.DevAddr = IFNULL(a.Addr, q.DevAddr),
+               q.DevTel = IFNULL(a.Tel, q.DevTel)
+         WHERE q.MRowID = MRowID;
+    ELSE
+        UPDATE SM_tblQuote q SET q.ObjSignID = IFNULL(ObjSignID, '') WHERE q.MRowID = MRowID;
+    END IF;
+END //
+
+DELIMITER ;
