@@ -177,3 +177,69 @@ BEGIN
 END //
 
 DELIMITER ;
+
+DELIMITER //
+
+-- The quotation lines (GSQ) or order lines (GSO) an order may take (SM_frmOrderGSO): IsLoad 0, every line of the documents picked
+-- under SessionID (CZ_tblSelectedList); IsLoad 1, the lines ticked under SessionID (CZ_tblItemList mRowID/dRowID) as new order lines.
+CREATE PROCEDURE SM_spOrderItem_GSQ(IN SessionID VARCHAR(20), IN IsLoad BOOLEAN)
+BEGIN
+    SELECT LEFT(REPLACE(UUID(), '-', ''), 20) AS RowID, '' AS MRowID, '' AS SOMRowID, d.MRowID AS SQMRowID, '' AS SODRowID,
+           d.RowID AS SQDRowID, q.QuoteID AS SQID, q.QuoteDate AS SQDate, d.DevDate, NULL AS LtdDate, d.StoreID, d.ItemID,
+           IFNULL(c.ItemName1, '') AS ItemName1, IFNULL(c.ItemName1, '') AS CellHint, IFNULL(c.iItem, 0) AS iItem, d.ColorID, d.SizeID,
+           d.AbcID, d.UMID, IFNULL(c.UMID1, '') AS UMID1, IFNULL(c.UMID2, '') AS UMID2, IFNULL(c.UMID3, '') AS UMID3,
+           IFNULL(c.Factor, 1) AS Factor, IFNULL(c.Factor1, 1) AS Factor1, IFNULL(c.Factor3, 1) AS Factor3, d.QtyUM, d.QtyUM1, d.QtyUM2,
+           d.QtyUM3, d.UnitUM, d.OrglAmt, d.BaseAmt, d.PercentDis, d.OrglAmtDis, d.BaseAmtDis, d.OrglAmtBefVat, d.BaseAmtBefVat, d.VatID,
+           d.OrglAmtVat, d.BaseAmtVat, d.OrglAmtBefVat + d.OrglAmtVat AS OrglAmtAftVat, d.BaseAmtBefVat + d.BaseAmtVat AS BaseAmtAftVat,
+           d.Margin1, d.Margin2, d.Remark1, d.Remark2, d.SignalID, FALSE AS IsReserve, d.Label, 0 AS iRow
+      FROM SM_tblQuoteItem d JOIN SM_tblQuote q ON q.MRowID = d.MRowID LEFT JOIN CL_tblItemList c ON c.ItemID = d.ItemID
+     WHERE IF(IFNULL(IsLoad, 0),
+              EXISTS (SELECT 1 FROM CZ_tblItemList t WHERE t.SessionID = SessionID AND t.mRowID = d.MRowID AND t.dRowID = d.RowID),
+              EXISTS (SELECT 1 FROM CZ_tblSelectedList l WHERE l.SessionID = SessionID AND l.MRowID = d.MRowID))
+     ORDER BY q.QuoteDate, q.QuoteID, d.iRow;
+END //
+
+CREATE PROCEDURE SM_spOrderItem_GSO(IN SessionID VARCHAR(20), IN IsLoad BOOLEAN)
+BEGIN
+    SELECT LEFT(REPLACE(UUID(), '-', ''), 20) AS RowID, '' AS MRowID, d.MRowID AS SOMRowID, '' AS SQMRowID, d.RowID AS SODRowID,
+           '' AS SQDRowID, o.OrderID AS SOID, o.OrderDate AS SODate, d.DevDate, d.LtdDate, d.StoreID, d.ItemID,
+           IFNULL(c.ItemName1, '') AS ItemName1, IFNULL(c.ItemName1, '') AS CellHint, IFNULL(c.iItem, 0) AS iItem, d.ColorID, d.SizeID,
+           d.AbcID, d.UMID, IFNULL(c.UMID1, '') AS UMID1, IFNULL(c.UMID2, '') AS UMID2, IFNULL(c.UMID3, '') AS UMID3,
+           IFNULL(c.Factor, 1) AS Factor, IFNULL(c.Factor1, 1) AS Factor1, IFNULL(c.Factor3, 1) AS Factor3, d.QtyUM, d.QtyUM1, d.QtyUM2,
+           d.QtyUM3, d.UnitUM, d.OrglAmt, d.BaseAmt, d.PercentDis, d.OrglAmtDis, d.BaseAmtDis, d.OrglAmtBefVat, d.BaseAmtBefVat, d.VatID,
+           d.OrglAmtVat, d.BaseAmtVat, d.OrglAmtBefVat + d.OrglAmtVat AS OrglAmtAftVat, d.BaseAmtBefVat + d.BaseAmtVat AS BaseAmtAftVat,
+           d.Margin1, d.Margin2, d.Remark1, d.Remark2, d.SignalID, d.IsReserve <> 0 AS IsReserve, d.Label, 0 AS iRow
+      FROM SM_tblOrderItem d JOIN SM_tblOrder o ON o.MRowID = d.MRowID LEFT JOIN CL_tblItemList c ON c.ItemID = d.ItemID
+     WHERE IF(IFNULL(IsLoad, 0),
+              EXISTS (SELECT 1 FROM CZ_tblItemList t WHERE t.SessionID = SessionID AND t.mRowID = d.MRowID AND t.dRowID = d.RowID),
+              EXISTS (SELECT 1 FROM CZ_tblSelectedList l WHERE l.SessionID = SessionID AND l.MRowID = d.MRowID))
+     ORDER BY o.OrderDate, o.OrderID, d.iRow;
+END //
+
+-- The commissions of the quotations (an order's, GSQ) or orders (a note's, GSO; ComType is the screen's commission kind, not kept
+-- apart here) or notes (a return's, GSI) picked under SessionID, as the commission grids load them.
+CREATE PROCEDURE SM_spOrderCom_GSQ(IN SessionID VARCHAR(20))
+BEGIN
+    SELECT LEFT(REPLACE(UUID(), '-', ''), 20) AS RowID, '' AS MRowID, c.ReceiverID, IFNULL(o.ObjectName1, '') AS ReceiverName, c.ItemID,
+           c.QtyUM1, c.QtyUM2, c.UnitCom1, c.UnitCom2, c.PerCom, c.BaseAmt, c.ComAmt
+      FROM SM_tblQuoteCom c LEFT JOIN CL_tblObjectList o ON o.ObjectID = c.ReceiverID
+     WHERE EXISTS (SELECT 1 FROM CZ_tblSelectedList l WHERE l.SessionID = SessionID AND l.MRowID = c.MRowID);
+END //
+
+CREATE PROCEDURE SM_spDeliveryCom_GSO(IN SessionID VARCHAR(20), IN ComType TINYINT)
+BEGIN
+    SELECT LEFT(REPLACE(UUID(), '-', ''), 20) AS RowID, '' AS MRowID, c.ReceiverID, IFNULL(o.ObjectName1, '') AS ReceiverName, c.ItemID,
+           c.QtyUM1, c.QtyUM2, c.UnitCom1, c.UnitCom2, c.PerCom, c.BaseAmt, c.ComAmt
+      FROM SM_tblOrderCom c LEFT JOIN CL_tblObjectList o ON o.ObjectID = c.ReceiverID
+     WHERE EXISTS (SELECT 1 FROM CZ_tblSelectedList l WHERE l.SessionID = SessionID AND l.MRowID = c.MRowID);
+END //
+
+CREATE PROCEDURE SM_spDeliveryCom_GSI(IN SessionID VARCHAR(20))
+BEGIN
+    SELECT LEFT(REPLACE(UUID(), '-', ''), 20) AS RowID, '' AS MRowID, c.ReceiverID, IFNULL(o.ObjectName1, '') AS ReceiverName, c.ItemID,
+           c.QtyUM1, c.QtyUM2, c.UnitCom1, c.UnitCom2, c.PerCom, c.BaseAmt, c.ComAmt
+      FROM SM_tblDeliveryCom c LEFT JOIN CL_tblObjectList o ON o.ObjectID = c.ReceiverID
+     WHERE EXISTS (SELECT 1 FROM CZ_tblSelectedList l WHERE l.SessionID = SessionID AND l.MRowID = c.MRowID);
+END //
+
+DELIMITER ;
