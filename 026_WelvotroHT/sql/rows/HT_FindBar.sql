@@ -1,5 +1,5 @@
 -- Start-up rows: the find bars of HT's sheets, shift list and clock screens, and HT's system lists (HTA1 the parts of a shift off, TimeID the
--- kinds of hours, OverID the kinds of overtime, KindID the kinds of piece work).
+-- kinds of hours, OverID the kinds of overtime; the kinds KindID are YP's list).
 INSERT INTO AP_tblFindBar (FindID, DataFind, DataField, DataType, DataCaption1, DataCaption2, DataFunc, iRow) VALUES
 ('HTV', 'H.PeriodID', 'PeriodID', 4, N'Kỳ', 'Period', 'Like', 1),
 ('HTV', 'H.BranchID', 'BranchID', 4, N'Đơn vị', 'Branch', 'Like', 2),
@@ -72,6 +72,4 @@ INSERT IGNORE INTO AP_tblSystemList (FilterID, CodeID, CodeName1, CodeName2, iRo
 ('TimeID', 'N2', N'Giờ đêm sản phẩm', N'Giờ đêm sản phẩm', 6),
 ('OverID', '1NT', N'Làm thêm ngày thường', N'Làm thêm ngày thường', 1),
 ('OverID', '2RM', N'Làm thêm ngày nghỉ', N'Làm thêm ngày nghỉ', 2),
-('OverID', '3LE', N'Làm thêm ngày lễ', N'Làm thêm ngày lễ', 3),
-('KindID', 'P1', N'Sản phẩm', N'Sản phẩm', 1),
-('KindID', 'P2', N'Công đoạn', N'Công đoạn', 2);
+('OverID', '3LE', N'Làm thêm ngày lễ', N'Làm thêm ngày lễ', 3);
