@@ -69,4 +69,42 @@ Public Class EMTests
         Assert.Equal({"T9S2"}, work.DetailData.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("ServiceID"))).ToArray())
         Assert.Equal("Kiểm tra", work.DetailData.Rows(0)("ServiceName1"))
     End Sub
+    <Fact>
+    Public Sub Work_AddedOnItsScreenIsSavedWithItsKind()
+        Exec("DELETE FROM EM_tblWork WHERE WorkID = 'T9WA'")
+        Dim screen = Session.Open("EWL")
+        Using Session.Answer(DialogResult.OK)
+            Session.Press(screen, "btnAdd")
+            Session.Enter(screen, "txtWorkID", "T9WA")
+            Session.Enter(screen, "txtWorkName1", "Tra dầu máy")
+            Session.Press(screen, "btnSave")
+        End Using
+        Assert.Equal(0, CInt(Value("SELECT iWork FROM EM_tblWork WHERE WorkID = 'T9WA' AND WorkName1 = 'Tra dầu máy'")))
+    End Sub
+
+    <Fact>
+    Public Sub Plan_CalcDatesFollowTheJobsCycleAfterTheLastResult()
+        Dim d1 = CDate(Value("SELECT Date1 FROM AD_tblPeriodList WHERE PeriodID = '" & JS_PeriodID & "'"))
+        Dim d2 = CDate(Value("SELECT Date2 FROM AD_tblPeriodList WHERE PeriodID = '" & JS_PeriodID & "'"))
+        Exec("DELETE FROM EM_tblMachine WHERE MachineID IN ('T9M1', 'T9M2')")
+        Exec("DELETE FROM EM_tblWork WHERE WorkID = 'T9WC'")
+        Exec("DELETE FROM EM_tblOrder WHERE MRowID = 'T9EO'")
+        Exec("DELETE FROM EM_tblResult WHERE MRowID = 'T9ER'")
+        Exec("INSERT INTO EM_tblMachine (MachineID, MachineName1, ModelID, DepartID) VALUES ('T9M1', 'Máy 1', 'T9MD', 'T9D'), ('T9M2', 'Máy 2', 'T9MD', 'T9X')")
+        Exec("INSERT INTO EM_tblWork (WorkID, WorkName1, ModelID, CycleDay, iWork) VALUES ('T9WC', 'Bảo dưỡng 10 ngày', 'T9MD', 10, 1)")
+        Exec("INSERT INTO EM_tblOrder (MRowID, OrderID, WorkID) VALUES ('T9EO', 'T9EO', 'T9WC')")
+        Exec("INSERT INTO EM_tblResult (MRowID, ResultID, EOMRowID, MachineID, ResultDate) VALUES ('T9ER', 'T9ER', 'T9EO', 'T9M1', '" & d1.AddDays(-3).ToString("yyyy-MM-dd") & "')")
+        Dim plan As New EM_clsMaster With {.Trans = New JS_clsTrans With {.TransID = "EM"}}
+        plan.ListLoad(" WHERE (M.MRowID='')")
+        plan.ListAdd()("DepartID") = "T9D"
+        plan.Detail_Calc(New JS_ParaFR With {.SessionID = JS_NewID(), .ItemGrpID = "T9MD"})
+
+        ' Due 10 days after the result of 3 days before the period, then every 10 days; the other department's machine is left out.
+        Dim due As New List(Of Date)
+        Dim d = d1.AddDays(7)
+        While d <= d2 : due.Add(d) : d = d.AddDays(10) : End While
+        Dim rows = plan.DetailData.Rows.Cast(Of DataRow).Where(Function(r) CStr(r("WorkID")) = "T9WC").ToList()
+        Assert.All(rows, Sub(r) Assert.Equal("T9M1", CStr(r("MachineID"))))
+        Assert.Equal(due, rows.Select(Function(r) CDate(r("PlanDate"))).ToList())
+    End Sub
 End Class

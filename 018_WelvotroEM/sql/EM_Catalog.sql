@@ -50,6 +50,7 @@ CREATE TABLE EM_tblMachine (
     MachineName1 VARCHAR(100) NOT NULL DEFAULT '',
     MachineName2 VARCHAR(100) NOT NULL DEFAULT '',
     ModelID      VARCHAR(25)  NOT NULL DEFAULT '',
+    MacCateID    VARCHAR(10)  NOT NULL DEFAULT '',
     ProdLineID   VARCHAR(10)  NOT NULL DEFAULT '',
     DepartID     VARCHAR(20)  NOT NULL DEFAULT '',
     BranchID     VARCHAR(10)  NOT NULL DEFAULT '',
@@ -166,6 +167,8 @@ BEGIN
            t.ShiftEmp = IFNULL(ShiftEmp, 0), t.ShiftHour = IFNULL(ShiftHour, 0), t.WorkShift = IFNULL(WorkShift, 0),
            t.WorkDay = IFNULL(WorkDay, 0), t.IsLocked = IFNULL(IsLocked, 0)
      WHERE t.ModelID = ModelID;
+    -- A machine's category (MacCateID, read by MM's capacity copy) is its model's.
+    UPDATE EM_tblMachine m SET m.MacCateID = IFNULL(MacCateID, '') WHERE m.ModelID = ModelID;
 END //
 
 CREATE PROCEDURE EM_spModel_Ref(IN ModelID VARCHAR(25))
@@ -279,7 +282,8 @@ BEGIN
     UPDATE EM_tblMachine t
        SET t.MachineName1 = IFNULL(MachineName1, ''), t.MachineName2 = IFNULL(MachineName2, ''), t.ModelID = IFNULL(ModelID, ''),
            t.ProdLineID = IFNULL(ProdLineID, ''), t.DepartID = IFNULL(DepartID, ''), t.BranchID = IFNULL(BranchID, ''),
-           t.SeriNo = IFNULL(SeriNo, ''), t.PeriodID1 = IFNULL(PeriodID1, ''), t.PeriodID2 = IFNULL(PeriodID2, ''), t.IsLocked = IFNULL(IsLocked, 0)
+           t.SeriNo = IFNULL(SeriNo, ''), t.PeriodID1 = IFNULL(PeriodID1, ''), t.PeriodID2 = IFNULL(PeriodID2, ''), t.IsLocked = IFNULL(IsLocked, 0),
+           t.MacCateID = IFNULL((SELECT o.MacCateID FROM EM_tblModel o WHERE o.ModelID = t.ModelID), '')
      WHERE t.MachineID = MachineID;
 END //
 

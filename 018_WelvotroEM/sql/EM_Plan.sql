@@ -6,7 +6,7 @@ CREATE TABLE EM_tblMaster (
     MasterID    VARCHAR(30)  NOT NULL DEFAULT '',
     DepartID    VARCHAR(20)  NOT NULL DEFAULT '',
     BranchID    VARCHAR(10)  NOT NULL DEFAULT '',
-    Periodic    TINYINT      NOT NULL DEFAULT 0,
+    Periodic    VARCHAR(1)   NOT NULL DEFAULT '',
     PeriodID    VARCHAR(10)  NOT NULL DEFAULT '',
     Memo1       VARCHAR(500) NOT NULL DEFAULT '',
     Memo2       VARCHAR(500) NOT NULL DEFAULT '',
@@ -127,9 +127,9 @@ END //
 -- Plans ------------------------------------------------------------------------------------------------------
 CREATE PROCEDURE EM_spMaster_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
-    SET @EM_sql = CONCAT('SELECT H.* FROM (SELECT m.MRowID, m.MasterID, m.DepartID, m.BranchID, m.Periodic, m.PeriodID, m.Memo1, m.Memo2, ',
-                         'm.iApp, m.iClosed, m.TransID, m.CreatorID, m.CreatedDate FROM EM_tblMaster m WHERE m.TransID = ?) H ',
-                         IFNULL(`Where`, ''), ' ORDER BY H.PeriodID, H.MasterID');
+    SET @EM_sql = CONCAT('SELECT M.* FROM (SELECT m.MRowID, m.MasterID, m.DepartID, m.BranchID, m.Periodic, m.PeriodID, m.Memo1, m.Memo2, ',
+                         'm.iApp, m.iClosed, m.TransID, m.CreatorID, m.CreatedDate FROM EM_tblMaster m WHERE m.TransID = ?) M ',
+                         IFNULL(`Where`, ''), ' ORDER BY M.PeriodID, M.MasterID');
     SET @EM_trans = IFNULL(TransID, '');
     PREPARE EM_stmt FROM @EM_sql;
     EXECUTE EM_stmt USING @EM_trans;
@@ -137,7 +137,7 @@ BEGIN
 END //
 
 CREATE PROCEDURE EM_spMaster_Save(IN MRowID VARCHAR(20), IN MasterID VARCHAR(30), IN Memo1 VARCHAR(500), IN Memo2 VARCHAR(500),
-    IN DepartID VARCHAR(20), IN BranchID VARCHAR(10), IN Periodic TINYINT, IN PeriodID VARCHAR(10), IN iApp TINYINT, IN CreatorID VARCHAR(20),
+    IN DepartID VARCHAR(20), IN BranchID VARCHAR(10), IN Periodic VARCHAR(1), IN PeriodID VARCHAR(10), IN iApp TINYINT, IN CreatorID VARCHAR(20),
     IN iSave TINYINT, IN FixedID VARCHAR(30), IN LenNo INT, IN IsFront BOOLEAN, IN IsAutoID BOOLEAN, IN MenuID VARCHAR(10), IN SessionID VARCHAR(20))
 BEGIN
     DECLARE vID VARCHAR(20) DEFAULT IFNULL(MRowID, '');
@@ -149,7 +149,7 @@ BEGIN
     END IF;
     UPDATE EM_tblMaster m
        SET m.MasterID = vNo, m.Memo1 = IFNULL(Memo1, ''), m.Memo2 = IFNULL(Memo2, ''), m.DepartID = IFNULL(DepartID, ''),
-           m.BranchID = IFNULL(BranchID, ''), m.Periodic = IFNULL(Periodic, 0), m.PeriodID = IFNULL(PeriodID, ''), m.iApp = IFNULL(iApp, 0)
+           m.BranchID = IFNULL(BranchID, ''), m.Periodic = IFNULL(Periodic, ''), m.PeriodID = IFNULL(PeriodID, ''), m.iApp = IFNULL(iApp, 0)
      WHERE m.MRowID = vID;
     DELETE d FROM EM_tblMasterDetail d WHERE d.MRowID = vID;
     UPDATE EM_tblMasterDetail d SET d.MRowID = vID, d.SessionID = '' WHERE d.SessionID = IFNULL(SessionID, '') AND d.MRowID = '';
@@ -164,7 +164,8 @@ END //
 
 CREATE PROCEDURE EM_spMasterDetail_Load(IN MRowID VARCHAR(20), IN IsTemp BOOLEAN)
 BEGIN
-    SELECT d.MachineID, IFNULL(c.MachineName1, '') AS MachineName1, d.WorkID, IFNULL(w.WorkName1, '') AS WorkName1, d.PlanDate, d.Remark
+    SELECT d.MachineID, IFNULL(c.MachineName1, '') AS MachineName1, d.WorkID, IFNULL(w.WorkName1, '') AS WorkName1, d.PlanDate,
+           MONTH(d.PlanDate) AS iMonth, d.Remark
       FROM EM_tblMasterDetail d LEFT JOIN EM_tblMachine c ON c.MachineID = d.MachineID LEFT JOIN EM_tblWork w ON w.WorkID = d.WorkID
      WHERE (IFNULL(IsTemp, 0) = 0 AND d.MRowID = MRowID AND d.SessionID = '') OR (IFNULL(IsTemp, 0) = 1 AND d.SessionID = MRowID)
      ORDER BY d.PlanDate, d.MachineID, d.RowID;
@@ -182,11 +183,11 @@ END //
 -- Orders -----------------------------------------------------------------------------------------------------
 CREATE PROCEDURE EM_spOrder_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
-    SET @EM_sql = CONCAT('SELECT H.* FROM (SELECT o.MRowID, o.OrderID, o.OrderDate, o.Memo1, o.Memo2, o.DepartID, o.BranchID, o.ModelID, ',
+    SET @EM_sql = CONCAT('SELECT O.* FROM (SELECT o.MRowID, o.OrderID, o.OrderDate, o.Memo1, o.Memo2, o.DepartID, o.BranchID, o.ModelID, ',
                          'o.WorkID, IFNULL(w.WorkName1, '''') AS WorkName1, IFNULL(w.iWork, 0) AS iWork, o.StaffID, o.iApp, o.iClosed, ',
                          '(SELECT COUNT(*) FROM EM_tblResult r WHERE r.EOMRowID = o.MRowID) AS ProgrEO, o.TransID, o.CreatorID, o.CreatedDate ',
-                         'FROM EM_tblOrder o LEFT JOIN EM_tblWork w ON w.WorkID = o.WorkID) H ',
-                         IFNULL(`Where`, ''), ' ORDER BY H.OrderDate, H.OrderID');
+                         'FROM EM_tblOrder o LEFT JOIN EM_tblWork w ON w.WorkID = o.WorkID) O ',
+                         IFNULL(`Where`, ''), ' ORDER BY O.OrderDate, O.OrderID');
     PREPARE EM_stmt FROM @EM_sql;
     EXECUTE EM_stmt;
     DEALLOCATE PREPARE EM_stmt;
@@ -322,13 +323,13 @@ END //
 -- Results ----------------------------------------------------------------------------------------------------
 CREATE PROCEDURE EM_spResult_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
-    SET @EM_sql = CONCAT('SELECT H.* FROM (SELECT r.MRowID, r.ResultID, r.ResultDate, r.Memo1, r.Memo2, r.EOMRowID, IFNULL(o.OrderID, '''') AS OrderID, ',
+    SET @EM_sql = CONCAT('SELECT R.* FROM (SELECT r.MRowID, r.ResultID, r.ResultDate, r.Memo1, r.Memo2, r.EOMRowID, IFNULL(o.OrderID, '''') AS OrderID, ',
                          'IFNULL(o.DepartID, '''') AS DepartID, IFNULL(b.ObjectName1, '''') AS ObjectName1, IFNULL(o.ModelID, '''') AS ModelID, ',
                          'r.MachineID, IFNULL(o.WorkID, '''') AS WorkID, IFNULL(w.WorkName1, '''') AS WorkName1, r.BranchID, r.Review, r.Reviewer, ',
                          'r.iResult, r.iApp, r.iClosed, r.TransID, r.CreatorID, r.CreatedDate FROM EM_tblResult r ',
                          'LEFT JOIN EM_tblOrder o ON o.MRowID = r.EOMRowID LEFT JOIN EM_tblWork w ON w.WorkID = o.WorkID ',
-                         'LEFT JOIN CL_tblObjectList b ON b.ObjectID = o.DepartID) H ',
-                         IFNULL(`Where`, ''), ' ORDER BY H.ResultDate, H.ResultID');
+                         'LEFT JOIN CL_tblObjectList b ON b.ObjectID = o.DepartID) R ',
+                         IFNULL(`Where`, ''), ' ORDER BY R.ResultDate, R.ResultID');
     PREPARE EM_stmt FROM @EM_sql;
     EXECUTE EM_stmt;
     DEALLOCATE PREPARE EM_stmt;

@@ -86,3 +86,24 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('EMLS', 'PartNo', 'PartNo', N'Part No', 100, 4, 0, '', 3, 0, 1, 1),
 ('EMLS', 'QtyUM1', 'QtyUM1', N'Số lượng', 90, 2, 2, 'N2', 4, 1, 1, 1),
 ('EMLS', 'LifeDay', 'LifeDay', N'Tuổi thọ (ngày)', 90, 2, 2, 'N0', 5, 0, 1, 1);
+-- The kinds of maintenance job (cmbiWork on EWL and EO): 1 is a job of one machine model, which then must be named.
+INSERT IGNORE INTO AP_tblSystemList (FilterID, CodeID, CodeName1, CodeName2, iRow) VALUES
+('iWorkEM', '0', N'Công việc chung', N'General job', 1),
+('iWorkEM', '1', N'Công việc theo model máy', N'Job of a machine model', 2);
+-- The pickers of an order's plan lines (EM_frmOrderGEM) and of a result's order machine (EM_frmResultGeo).
+INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly) VALUES ('EM2EO', 'Lệnh bảo trì: chọn kế hoạch', 1), ('EO2ER', 'Kết quả bảo trì: chọn lệnh', 1);
+INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex, IsSum, IsAllowEdit, IsVisible) VALUES
+('EM2EO', 'MasterID', 'MasterID', N'Kế hoạch', 100, 4, 0, '', 0, 0, 0, 1),
+('EM2EO', 'PeriodID', 'PeriodID', N'Kỳ', 70, 4, 0, '', 1, 0, 0, 1),
+('EM2EO', 'MachineID', 'MachineID', N'Mã máy', 110, 4, 0, '', 2, 0, 0, 1),
+('EM2EO', 'MachineName1', 'MachineName1', N'Tên máy', 180, 4, 0, '', 3, 0, 0, 1),
+('EM2EO', 'WorkID', 'WorkID', N'Hạng mục', 90, 4, 0, '', 4, 0, 0, 1),
+('EM2EO', 'WorkName1', 'WorkName1', N'Tên hạng mục', 180, 4, 0, '', 5, 0, 0, 1),
+('EM2EO', 'PlanDate', 'PlanDate', N'Ngày kế hoạch', 90, 3, 0, '', 6, 0, 0, 1),
+('EO2ER', 'OrderID', 'OrderID', N'Lệnh', 100, 4, 0, '', 0, 0, 0, 1),
+('EO2ER', 'OrderDate', 'OrderDate', N'Ngày lệnh', 90, 3, 0, '', 1, 0, 0, 1),
+('EO2ER', 'ObjectName1', 'ObjectName1', N'Bộ phận', 150, 4, 0, '', 2, 0, 0, 1),
+('EO2ER', 'MachineID', 'MachineID', N'Mã máy', 110, 4, 0, '', 3, 0, 0, 1),
+('EO2ER', 'MachineName1', 'MachineName1', N'Tên máy', 180, 4, 0, '', 4, 0, 0, 1),
+('EO2ER', 'WorkName1', 'WorkName1', N'Hạng mục', 180, 4, 0, '', 5, 0, 0, 1),
+('EO2ER', 'PlanDate', 'PlanDate', N'Ngày kế hoạch', 90, 3, 0, '', 6, 0, 0, 1);
