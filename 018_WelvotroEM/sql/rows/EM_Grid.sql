@@ -107,3 +107,8 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('EO2ER', 'MachineName1', 'MachineName1', N'Tên máy', 180, 4, 0, '', 4, 0, 0, 1),
 ('EO2ER', 'WorkName1', 'WorkName1', N'Hạng mục', 180, 4, 0, '', 5, 0, 0, 1),
 ('EO2ER', 'PlanDate', 'PlanDate', N'Ngày kế hoạch', 90, 3, 0, '', 6, 0, 0, 1);
+-- A result's outcome (cmbiResult on ER): the list opens on those not finished (0).
+INSERT IGNORE INTO AP_tblSystemList (FilterID, CodeID, CodeName1, CodeName2, iRow) VALUES
+('iResultER', '0', N'Chưa hoàn thành', N'Not finished', 1),
+('iResultER', '1', N'Đạt', N'Passed', 2),
+('iResultER', '2', N'Không đạt', N'Failed', 3);
