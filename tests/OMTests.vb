@@ -263,4 +263,42 @@ Public Class OMTests
         Exec("INSERT INTO OM_tblInvoiceItem (RowID, MRowID, OFMRowID, OFID, FItemID, QtyUM) VALUES ('T8OF1F', 'T8OV1', 'T8OF1', 'T8OF-1', '" & Item & "', 40)")
         Assert.Empty(listed())
     End Sub
+
+    ' OE sends materials from the plant's store to the vendor's (an export mode), OI takes them back (an import mode): the lines
+    ' are saved under the document and shown again on reopen.
+    <Theory>
+    <InlineData("OE", 2, "T8OK", "T8OG")>
+    <InlineData("OI", 1, "T8OG", "T8OK")>
+    Public Sub Material_SavesTheLinesAndTheyComeBackOnReopen(code As String, mode As Integer, store1 As String, store2 As String)
+        Clear()
+        Exec("INSERT IGNORE INTO CL_tblItemIEMode (IEModeID, IEModeName1, iIEMode, TransID) VALUES ('T8" & code & "', 'Gia công thử', " & mode & ", '" & code & "')")
+        Exec("INSERT IGNORE INTO CL_tblStoreList (StoreID, StoreName1, iStore) VALUES ('T8OG', 'Kho nhà gia công thử', 2)")
+        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('T8K1', 'Kho thử', 0)")
+        Exec("DELETE FROM IM_tblMoveItem WHERE ItemID = '" & Item & "'")
+        Exec("DELETE FROM GA_tblEntry WHERE DocumentID = 'T8" & code & "-1'")
+        JS_dtAcct = Nothing
+        Dim screen = Session.Open(code)
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "txtDocumentID", "T8" & code & "-1")
+        Session.Enter(screen, "slkObjectID", Vendor)
+        Session.Enter(screen, "cmbIEModeID", "T8" & code)
+        Session.Enter(screen, "cmbStageID", "T8OS")
+        Session.Enter(screen, "txtMemo1", "Gia công thử")
+        Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
+        Dim data = CType(CType(lines.DataSource, BindingSource).DataSource, DataTable)
+        Dim line = data.NewRow()
+        JS_Data.JS_FixNull(line)
+        data.Rows.Add(line)
+        lines.SetRowCellValue(0, "ItemID", Item)
+        lines.SetRowCellValue(0, "StoreID1", store1)
+        lines.SetRowCellValue(0, "StoreID2", store2)
+        lines.SetRowCellValue(0, "IvmAcctID", "T8K1")
+        lines.SetRowCellValue(0, "QtyUM1", 25D)
+        Save(screen)
+        Assert.Equal({"T8" & code & "-1 25"}, Rows("SELECT CONCAT(e.DocumentID, ' ', ROUND(i.QtyUM1)) FROM IM_tblMoveItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID WHERE i.ItemID = '" & Item & "'"))
+        Dim reopened = Session.Open(code)
+        Pick(reopened, "DocumentID", "T8" & code & "-1")
+        lines = Session.Find(Of GridView)(reopened, "dgvItem")
+        Assert.Equal(Item & " " & store2 & " 25", lines.GetRowCellValue(0, "ItemID") & " " & lines.GetRowCellValue(0, "StoreID2") & " " & CDec(lines.GetRowCellValue(0, "QtyUM1")).ToString("0.##"))
+    End Sub
 End Class

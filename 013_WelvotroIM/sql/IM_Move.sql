@@ -83,7 +83,7 @@ BEGIN
         'IFNULL(v.DevReceiver, '''') AS DevReceiver, IFNULL(v.DevAddr, '''') AS DevAddr, IFNULL(v.DevShipper, '''') AS DevShipper, ',
         'IFNULL(v.DevDriver, '''') AS DevDriver, IFNULL(v.DevTel, '''') AS DevTel, IFNULL(v.DevTruck, '''') AS DevTruck, ',
         'IFNULL(v.DevTruckID, '''') AS DevTruckID, IFNULL(v.DevWeigh, '''') AS DevWeigh, IFNULL(v.InvNo, '''') AS InvNo, IFNULL(v.InvSeri, '''') AS InvSeri, ',
-        ''''' AS RefID, DATE_FORMAT(e.DocumentDate, ''%Y/%m'') AS PeriodID, 0 AS Inherited, e.CreatorID, e.CreatedDate, ',
+        ''''' AS RefID, '''' AS DevMobile, 0 AS ProcPer, DATE_FORMAT(e.DocumentDate, ''%Y/%m'') AS PeriodID, 0 AS Inherited, e.CreatorID, e.CreatedDate, ',
         'IFNULL((SELECT LEAST(100, ROUND(100 * SUM(n.QtyUM1) / NULLIF((SELECT SUM(x.QtyUM1) FROM IM_tblMoveItem x WHERE x.MRowID = e.MRowID), 0))) ',
         'FROM IM_tblMoveItem n WHERE n.IXMRowID = e.MRowID AND n.MRowID <> e.MRowID), 0) AS ProgrIX ',
         'FROM GA_tblEntry e JOIN IM_tblMove m ON m.MRowID = e.MRowID LEFT JOIN CL_tblObjectList o ON o.ObjectID = e.ObjectID ',

@@ -80,6 +80,7 @@ Public Class MM_clsMaterial
             .Item("MRowID") = ""
             .Item("DocumentID") = ""
             .Item("DocumentDate") = JS_CurrentDate
+            .Item("EntryTime") = JS_CurrentDate
             .Item("Memo1") = ""
             .Item("Memo2") = ""
             .Item("ObjectID") = ""
