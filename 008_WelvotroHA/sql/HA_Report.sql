@@ -1,4 +1,4 @@
--- HA reports on the payment batches: each writes z<OutputName>_<its name> and returns the rows when IsReturn.
+-- HA reports on the payment batches, the salary results and HT's clock: each writes z<OutputName>_<its name> and returns the rows when IsReturn.
 
 DELIMITER //
 
@@ -70,6 +70,46 @@ BEGIN
      ORDER BY e.DepartID3, e.EmpID;
     DROP TEMPORARY TABLE IF EXISTS HR_tmpEmp;
     CALL HR_spOutput(OutputName, 'HA_rptPitSheet', IsReturn);
+END //
+
+-- HA41: each scan of the time clock (HT_tblMachineTime1, by the employee's code) between the dates, with the day and shift it counts for.
+CREATE PROCEDURE HA_rptScanSheet(IN SessionID VARCHAR(20), IN PeriodID VARCHAR(10), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(50),
+    IN EmpID VARCHAR(20), IN iReport TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN UserID VARCHAR(20), IN OutputName VARCHAR(100))
+BEGIN
+    CALL HR_spEmpList_OnDate(Date2);
+    DROP TEMPORARY TABLE IF EXISTS HR_tmpOut;
+    CREATE TEMPORARY TABLE HR_tmpOut AS
+    SELECT e.BranchID3 AS BranchID, e.DepartID3 AS DepartID, e.DepartName, e.EmpID, e.EmpName, m.WorkDate, m.ScanTime, m.ShiftID,
+           IFNULL(s.ShiftName1, '') AS ShiftName1, m.OffsetID, m.WorkHour, m.IsFixed
+      FROM HT_tblMachineTime1 m
+      JOIN HR_tmpEmp e ON e.EmpID = m.EmpID
+      LEFT JOIN HT_tblShiftList s ON s.ShiftID = m.ShiftID
+     WHERE m.WorkDate BETWEEN Date1 AND Date2
+       AND e.DepartID3 LIKE HR_fnLike(DepartID) AND e.EmpID LIKE HR_fnLike(EmpID)
+     ORDER BY e.DepartID3, e.EmpID, m.ScanTime;
+    DROP TEMPORARY TABLE IF EXISTS HR_tmpEmp;
+    CALL HR_spOutput(OutputName, 'HA_rptScanSheet', IsReturn);
+END //
+
+-- HA58: each day the clock worked out (HT_tblMachineWork) between the dates: the shift's hours against the hours clocked, the difference
+-- (clocked less the shift's), and the minutes late and early.
+CREATE PROCEDURE HA_rptTimeDiff(IN SessionID VARCHAR(20), IN PeriodID VARCHAR(10), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(50),
+    IN EmpID VARCHAR(20), IN iReport TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN UserID VARCHAR(20), IN OutputName VARCHAR(100))
+BEGIN
+    CALL HR_spEmpList_OnDate(Date2);
+    DROP TEMPORARY TABLE IF EXISTS HR_tmpOut;
+    CREATE TEMPORARY TABLE HR_tmpOut AS
+    SELECT e.BranchID3 AS BranchID, e.DepartID3 AS DepartID, e.DepartName, e.EmpID, e.EmpName, w.WorkDate, w.ShiftID,
+           IFNULL(s.ShiftName1, '') AS ShiftName1, w.TimeIn, w.TimeOut, IFNULL(s.ShiftHour, 0) AS ShiftHour, w.WorkHour,
+           w.WorkHour - IFNULL(s.ShiftHour, 0) AS DiffHour, w.WorkHourT, w.LateMin, w.EarlyMin
+      FROM HT_tblMachineWork w
+      JOIN HR_tmpEmp e ON e.EmpRowID = w.EmpRowID
+      LEFT JOIN HT_tblShiftList s ON s.ShiftID = w.ShiftID
+     WHERE w.WorkDate BETWEEN Date1 AND Date2
+       AND e.DepartID3 LIKE HR_fnLike(DepartID) AND e.EmpID LIKE HR_fnLike(EmpID)
+     ORDER BY e.DepartID3, e.EmpID, w.WorkDate;
+    DROP TEMPORARY TABLE IF EXISTS HR_tmpEmp;
+    CALL HR_spOutput(OutputName, 'HA_rptTimeDiff', IsReturn);
 END //
 
 DELIMITER ;
