@@ -24,8 +24,10 @@ BEGIN
              WHERE d.WorkDate BETWEEN Date1 AND Date2) q;
 END //
 
+-- HA51 calls it too, with IsAll for the all-shifts box that HT61 passes as IsAllShift.
 CREATE PROCEDURE HT_rptTimeSheet1(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(250), IN JobTitleID VARCHAR(250), IN EmpID VARCHAR(250),
-    IN IsAudit BOOLEAN, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN IsAllShift BOOLEAN, IN IsAbsent BOOLEAN, IN UserID VARCHAR(20), IN OutputName VARCHAR(100))
+    IN IsAudit BOOLEAN, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN IsAllShift BOOLEAN, IN IsAbsent BOOLEAN, IN UserID VARCHAR(20), IN OutputName VARCHAR(100),
+    IN IsAll BOOLEAN)
 BEGIN
     CALL HT_spTimeLines(SessionID, DepartID, EmpID, Date1, Date2);
     DROP TEMPORARY TABLE IF EXISTS HT_tmpOut;
