@@ -1,7 +1,8 @@
 Imports DevExpress.XtraGrid.Views.Grid
 
 ' HA's payroll screens: the shift list on HT's shifts (HAS), the salary payment batches (HAP) filled from the branch's
-' employees and the period's salary results, and the leavers' report (HA77) on those batches.
+' employees and the period's salary results, the leavers' report (HA77) on those batches, and the time and salary runs (HAZ1, HAZ2)
+' and time reports on HT's rows.
 ' Employees, their jobs and the salary results are put in as rows.
 <Collection("Program")>
 Public Class HATests
@@ -44,6 +45,20 @@ Public Class HATests
         Exec("INSERT INTO HR_tblAllowance (AllowanceID, AllowanceName1, BranchID, CalcID) VALUES ('HATA', 'Phụ cấp thử', 'CN01', 'C01'), ('HATK', 'Biệt lệ thử', 'CN01', 'C01')")
         Exec("INSERT INTO HS_tblAllowance (MRowID, BranchID, PeriodID, AllowanceID) VALUES ('HATA', 'CN01', '" & JS_PeriodID & "', 'HATA'), ('HATK', 'CN01', '" & JS_PeriodID & "', 'HATK')")
         Exec("INSERT INTO HS_tblAllowanceDetail (MRowID, EmpRowID, Amount) VALUES ('HATA', 'HAT1', 200000), ('HATA', 'HAT3', 150000), ('HATK', 'HAT1', 999)")
+    End Sub
+
+    ' HT's time rows of HAT1 today: shift HATW (8 hours, a day's work), a time sheet line of 8 hours on it, two scans of the clock (and
+    ' one of a code that is no employee's) and the day the clock worked out of them, 7.5 hours.
+    Private Shared Sub TimeRows()
+        Dim day = "DATE('" & JS_CurrentDate.ToString("yyyy-MM-dd") & "')"
+        Exec("DELETE FROM HT_tblTimeDetail WHERE MRowID = 'HATT'") : Exec("DELETE FROM HT_tblTime WHERE MRowID = 'HATT'")
+        Exec("DELETE FROM HT_tblMachineTime1 WHERE EmpID LIKE 'HAT%'") : Exec("DELETE FROM HT_tblMachineWork WHERE EmpRowID LIKE 'HAT%'")
+        Exec("REPLACE INTO HT_tblShiftList (ShiftID, ShiftName1, ShiftWork, ShiftHour, iShift) VALUES ('HATW', 'Ca thử', 1, 8, 1)")
+        Exec("INSERT INTO HT_tblTime (MRowID, MenuID, BranchID, PeriodID) VALUES ('HATT', 'HTV', 'CN01', '" & JS_PeriodID & "')")
+        Exec("INSERT INTO HT_tblTimeDetail (MRowID, EmpRowID, ShiftID, WorkDate, WorkHour1) SELECT 'HATT', 'HAT1', 'HATW', " & day & ", 8")
+        Exec("INSERT INTO HT_tblMachineTime1 (EmpID, ScanTime, WorkDate, ShiftID, WorkHour) SELECT x.EmpID, " & day & " + INTERVAL x.H HOUR, " & day & ", 'HATW', x.W " &
+             "FROM (SELECT 'HAT1' AS EmpID, 8 AS H, 0 AS W UNION ALL SELECT 'HAT1', 16, 7.5 UNION ALL SELECT 'HATZ', 9, 0) x")
+        Exec("INSERT INTO HT_tblMachineWork (EmpRowID, WorkDate, ShiftID, WorkHour, LateMin) SELECT 'HAT1', " & day & ", 'HATW', 7.5, 30")
     End Sub
 
     Private Shared Sub OnDialog(Of T As Form)(work As Action(Of T), open As Action)
@@ -261,5 +276,43 @@ Public Class HATests
         Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
         Dim rows = Enumerable.Range(0, grid.RowCount).Where(Function(i) CStr(grid.GetRowCellValue(i, "EmpID")).StartsWith("HAT"))
         Assert.Equal(expected, String.Join(" ", rows.Select(Function(i) grid.GetRowCellValue(i, "EmpID") & "=" & CDec(grid.GetRowCellValue(i, column)).ToString("0"))))
+    End Sub
+
+    ' HAZ1 then HAZ2: HAT1's 8 hours on the 8-hour shift are one day worked in the period's time totals; the salary run then pays
+    ' HAT1, employed the whole period, his basic pay, as the time pay sheet (HA61) shows.
+    <Fact>
+    Public Sub TimeThenSalaryCalc_TotalTheSheetAndPayThePeriod()
+        Staff()
+        TimeRows()
+        Exec("DELETE FROM HT_tblMaster WHERE EmpRowID LIKE 'HAT%'") : Exec("DELETE FROM HR_tblEmpSalary WHERE EmpRowID LIKE 'HAT%'")
+        Exec("INSERT INTO HR_tblEmpSalary (RowID, EmpRowID, Date1, iDayStd, SalaryBasic, IsPIT) VALUES ('HAT1', 'HAT1', '2025-01-01', 26, 9000000, 0)")
+        OnDialog(Of Welvotro.HA.HA_frmMaster1_Calc)(Sub(f) Session.Press(f, "btnPrint"), Sub() Welvotro.AP.AP_Menu.MenuMdi(New JS_MenuAllow With {.MenuID = "HAZ1"}))
+        OnDialog(Of Welvotro.HA.HA_frmMaster2_Calc)(Sub(f)
+                                                        Session.Enter(f, "chkIsCheck", False)
+                                                        Session.Press(f, "btnPrint")
+                                                    End Sub, Sub() Welvotro.AP.AP_Menu.MenuMdi(New JS_MenuAllow With {.MenuID = "HAZ2"}))
+        Exec("DELETE FROM HR_tblEmpSalary WHERE EmpRowID LIKE 'HAT%'")
+        Assert.Equal(1D, CDec(Scalar("SELECT WorkDay FROM HT_tblMaster WHERE EmpRowID = 'HAT1' AND PeriodID = '" & JS_PeriodID & "'")))
+        Dim report = Session.Open("HA61")
+        Session.Press(report, "btnGrid")
+        Dim grid = Session.Find(Of GridView)(report, "dgbGrid")
+        Assert.Equal(9000000D, CDec(grid.GetRowCellValue(Enumerable.Range(0, grid.RowCount).Single(Function(i) CStr(grid.GetRowCellValue(i, "EmpID")) = "HAT1"), "SalaryAmt1S")))
+    End Sub
+
+    ' The time reports on HT's rows: the clock's scans of the employees (HA41), the clocked hours against the shift's (HA58), the time
+    ' sheet's lines with the days they make (HA51) and the period's totals (HA52).
+    <Theory>
+    <InlineData("HA41", "WorkHour", "HAT1=0 HAT1=7.5")>
+    <InlineData("HA58", "DiffHour", "HAT1=-0.5")>
+    <InlineData("HA51", "WorkDayO", "HAT1=1")>
+    <InlineData("HA52", "WorkDayO", "HAT1=1")>
+    Public Sub TimeReports_ShowHTsRows(code As String, column As String, expected As String)
+        Staff()
+        TimeRows()
+        Dim screen = Session.Open(code)
+        Session.Press(screen, "btnGrid")
+        Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
+        Dim rows = Enumerable.Range(0, grid.RowCount).Where(Function(i) CStr(grid.GetRowCellValue(i, "EmpID")).StartsWith("HAT"))
+        Assert.Equal(expected, String.Join(" ", rows.Select(Function(i) grid.GetRowCellValue(i, "EmpID") & "=" & CDec(grid.GetRowCellValue(i, column)).ToString("0.##"))))
     End Sub
 End Class
