@@ -42,6 +42,27 @@ Public Class DMTests
         Next
     End Sub
 
+    ' A credit contract entered on DMC is written to DM_tblCredit.
+    <Fact>
+    Public Sub CreditContractSaves()
+        Clear()
+        Exec("DELETE FROM DM_tblCredit WHERE CreditID LIKE 'T7%'")
+        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('3417', 'Vay thử', 3)")
+        Exec("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, IsVendor) VALUES ('T7B', 'Ngân hàng thử', 1)")
+        JS_dtAcct = Nothing : JS_dtObject = Nothing
+        Dim screen = Session.Open("DMC")
+        Using Session.Answer(DialogResult.OK)
+            Session.Press(screen, "btnAdd")
+            Session.Enter(screen, "txtCreditID", "T7C1")
+            Session.Enter(screen, "cmbAcctID", "3417")
+            Session.Enter(screen, "slkBankID", "T7B")
+            Session.Enter(screen, "nudOrglAmt", 1000D)
+            Session.Enter(screen, "txtMemo1", "Vay ngắn hạn")
+            Session.Press(screen, "btnSave")
+        End Using
+        Assert.Equal({"T7B"}, Rows("SELECT BankID FROM DM_tblCredit WHERE CreditID = 'T7C1'"))
+    End Sub
+
     <Fact>
     Public Sub DocumentWithJournalLinesIsNotDeleted()
         Clear()
