@@ -282,5 +282,7 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('HREME', 'BonusHour', 'BonusHour', N'Giờ thưởng', 80, 2, 2, 'n0', 10, 0, 1, 1),
 ('HREME', 'Remark', 'Remark', N'Ghi chú', 200, 4, 1, '', 11, 0, 1, 1);
 INSERT INTO AP_tblFindBar (FindID, DataFind, DataField, DataType, DataCaption1, DataCaption2, DataFunc, iRow) VALUES
-('HRE', 'E.EmpID', 'EmpID', 4, N'Mã NV', 'Code', 'Like', 1), ('HRE', 'E.EmpName', 'EmpName', 4, N'Họ và tên', 'Name', 'Like', 2),
+('HRE', 'EmpID', 'EmpID', 4, N'Mã NV', 'Code', 'Like', 1), ('HRE', 'EmpName', 'EmpName', 4, N'Họ và tên', 'Name', 'Like', 2),
+('HRE', 'BranchID3', 'BranchID3', 4, N'Đơn vị', 'Branch', '=', 3), ('HRE', 'BranchID', 'BranchID', 4, N'Đơn vị (phiếu)', 'Branch (sheet)', '=', 4),
+('HRE', 'IsQuited', 'IsQuited', 1, N'Đã nghỉ việc', 'Quitted', '=', 5),
 ('HRA', 'E.AllowanceID', 'AllowanceID', 4, N'Mã', 'Code', 'Like', 1), ('HRA', 'E.AllowanceName1', 'AllowanceName1', 4, N'Tên', 'Name', 'Like', 2);
