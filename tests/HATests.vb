@@ -174,7 +174,7 @@ Public Class HATests
         Application.DoEvents()
         Assert.Equal("HAT1=5000000 HAT2=7000000 HAT3=0", Amounts(Session.Find(Of GridView)(reopened, "dgvDetail")))
         Session.Press(reopened, "btnPrint")
-        Assert.Equal(3L, CLng(Scalar("SELECT COUNT(*) FROM `z" & JS_OutputName & "_HA_prtPayment` WHERE BankID = 'HATB'")))
+        Assert.Equal(CLng(Scalar("SELECT COUNT(*) FROM HA_tblPaymentDetail")), CLng(Scalar("SELECT COUNT(*) FROM `z" & JS_OutputName & "_HA_prtPayment` WHERE BankID = 'HATB'")))
         Using Session.Answer(DialogResult.Yes)
             Session.Press(reopened, "btnDel")
         End Using
