@@ -1,3 +1,4 @@
+Imports DevExpress.XtraGrid.Views.Grid
 Imports Welvotro.FA
 
 <Collection("Program")>
@@ -11,6 +12,25 @@ Public Class FATests
             Return .ReturnDataTable
         End With
     End Function
+
+
+    ' The first day of the session's period, and a voucher of TransID with one line of the card, dated Day (FA_tblEntryDetail's
+    ' InvQty, FaAmt, DepAmt, DepCost, FaLife, DepLife).
+    Private Shared Function PeriodStart() As Date
+        Return CDate(Query("SELECT Date1 FROM AD_tblPeriodList WHERE PeriodID = '" & JS_PeriodID & "'").Rows(0)(0))
+    End Function
+
+    Private Shared Sub Voucher(transID As String, day As Date, card As String, faAmt As Integer, depAmt As Integer, faLife As Integer, depLife As Integer)
+        Dim sid = JS_NewID()
+        Query("CALL FA_spAdjustDetail_Save('" & sid & "', '', '" & card & "', 1, " & faAmt & ", " & depAmt & ", 0, " & faLife & ", " & depLife & ", '', '', '', '', '', '', '', 1)")
+        Query("CALL FA_spAdjust_Save('', '', '" & day.ToString("yyyy-MM-dd") & "', N'Thử', '', '', 'CN01', '" & transID & "', 1, 3, '', 'ADMIN', 2, '" & sid & "')")
+    End Sub
+
+    Private Shared Sub NewCard(card As String, assetID As String)
+        Query("CALL FA_spAssetList_Del('" & card & "')")
+        Query("DELETE FROM FA_tblEntryDetail WHERE CardID = '" & card & "'")
+        Query("CALL FA_spAssetList_Save('" & card & "', '" & assetID & "', N'Tài sản thử', '', '2026-01-01', 36, '2113', '2141', '', 'ADMIN', 2)")
+    End Sub
 
     <Fact>
     Public Sub Purchase_SavedVoucherComesBackWithItsLineOnReopen()
@@ -62,5 +82,81 @@ Public Class FATests
         Assert.Single(lines)
         Assert.Equal("TFA2", lines(0)("CardID"))
         Assert.Equal(100000D, CDec(lines(0)("DepAmt")))
+    End Sub
+
+    ' FL: an Excel sheet (as AP_ImportExcel saves it) adds the asset codes not yet listed; a listed code keeps its card.
+    <Fact>
+    Public Sub AssetList_ExcelImport_AddsTheNewCodes_AndLeavesAListedCardAsItWas()
+        NewCard("TFA6", "TFA-06")
+        Query("DELETE FROM FA_tblAssetList WHERE AssetID = 'TFA-07'")
+        Dim sheet = "`z" & JS_OutputName & "_FA_tmpAssetList`"
+        Query("DROP TABLE IF EXISTS " & sheet)
+        Query("CREATE TABLE " & sheet & " AS SELECT 'TFA-06' AS AssetID, N'Tủ đổi' AS AssetName1, 12 AS FaMax UNION ALL SELECT 'TFA-07', N'Bàn mới', 24")
+        Dim screen = Session.Open("FL")
+        Using Session.Answer(DialogResult.OK)
+            Session.Find(Of JS_Button)(screen, "btnTool").MenuStrip.Items("btnExcel").PerformClick()
+        End Using
+        Dim grid = Session.Find(Of GridView)(screen, "dgvList")
+        Assert.Equal({"TFA-06 Tài sản thử 36", "TFA-07 Bàn mới 24"}, Enumerable.Range(0, grid.RowCount).
+                     Select(Function(i) grid.GetRowCellValue(i, "AssetID") & " " & grid.GetRowCellValue(i, "AssetName1") & " " & grid.GetRowCellValue(i, "FaMax")).ToArray())
+        Assert.Equal("ADMIN", Query("SELECT CreatorID FROM FA_tblAssetList WHERE AssetID = 'TFA-07'").Rows(0)(0))
+        screen.Close()
+    End Sub
+
+    ' FA51: the opening balance before the period is the start (A); the period's depreciation is its change (B); what is left follows.
+    <Fact>
+    Public Sub DepreciationReport_SplitsTheStartFromThePeriod_AndShowsWhatIsLeft()
+        NewCard("TFA5", "TFA-05")
+        Voucher("FB", PeriodStart().AddDays(-1), "TFA5", 3600000, 600000, 36, 6)
+        Voucher("FP", PeriodStart(), "TFA5", 0, 100000, 0, 1)
+        Dim screen = Session.Open("FA51")
+        Session.Enter(screen, "cmbPeriodID1", JS_PeriodID)
+        Session.Enter(screen, "cmbPeriodID2", JS_PeriodID)
+        Session.Press(screen, "btnGrid")
+        Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
+        Dim row = Enumerable.Range(0, grid.RowCount).Single(Function(i) CStr(grid.GetRowCellValue(i, "AssetID")) = "TFA-05")
+        Assert.Equal("3600000 0 600000 100000 700000 2900000 29", String.Join(" ", {"FaAmtA", "FaAmtB", "DepAmtA", "DepAmtB", "DepAmt", "RmAmt", "RmLife"}.
+                     Select(Function(c) CDec(grid.GetRowCellValue(row, c)).ToString("0"))))
+        screen.Close()
+    End Sub
+
+    ' FA52: the lines before the period sum into one opening row; a liquidation in it takes the asset's figures off.
+    <Fact>
+    Public Sub CardLedger_SumsTheStartInOneRow_AndTakesALiquidationOff()
+        NewCard("TFA8", "TFA-08")
+        Voucher("FB", PeriodStart().AddDays(-20), "TFA8", 3000000, 500000, 30, 5)
+        Voucher("FP", PeriodStart().AddDays(-1), "TFA8", 0, 100000, 0, 1)
+        Voucher("FS", PeriodStart(), "TFA8", 3000000, 600000, 30, 6)
+        Dim ledger = Query("CALL FA_rptCardLedger('', '" & JS_PeriodID & "', '" & JS_PeriodID & "', '', 'TFA-08', 0, 1, 'ADMIN', '" & JS_OutputName & "')")
+        Assert.Equal({" 3000000 600000 6", "FS -3000000 -600000 -6"}, ledger.Rows.Cast(Of DataRow).
+                     Select(Function(r) Left(CStr(r("DocumentID")), 2) & " " & CDec(r("FaAmt")).ToString("0") & " " & CDec(r("DepAmt")).ToString("0") & " " & r("DepLife")).ToArray())
+    End Sub
+
+    ' FA55: only the pauses that cover the period; its pivot table is written though no rows come back.
+    <Fact>
+    Public Sub PausingReport_ListsThePausesOverThePeriod_AndWritesItsPivotTable()
+        NewCard("TFA9", "TFA-09")
+        Query("CALL FA_spAssetPause_Save('', 'TFA9', '2000/01', '2000/02', N'Cũ', '', 'ADMIN', 2)")
+        Query("CALL FA_spAssetPause_Save('', 'TFA9', '" & JS_PeriodID & "', '2999/12', N'Sửa chữa', '', 'ADMIN', 2)")
+        Query("CALL FA_rptPausing('', '" & JS_PeriodID & "', '', 'TFA-09', 0, 0, 0, 'ADMIN', '" & JS_OutputName & "')")
+        Dim pivot = Query("SELECT Remark1 FROM `z" & JS_OutputName & "_FA_tmpPausing2`")
+        Assert.Equal({"Sửa chữa"}, pivot.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
+    End Sub
+
+    ' FA71: a prepaid cost listed before the period, allocated once before it and once in it: its balance at the start and at the end.
+    <Fact>
+    Public Sub PreCostReport_TakesTheAllocationsBeforeAndInThePeriodOffTheCost()
+        Query("DELETE FROM FA_tblPreCostAllo WHERE PreRowID = 'TFAP1'")
+        Query("DELETE FROM FA_tblPreCostList WHERE RowID = 'TFAP1'")
+        Dim before = Query("SELECT PeriodID FROM AD_tblPeriodList WHERE Date2 < '" & PeriodStart().ToString("yyyy-MM-dd") & "' ORDER BY Date2 DESC LIMIT 1").Rows(0)(0)
+        Query("INSERT INTO FA_tblPreCostList (RowID, BranchID, PeriodID, PreAcctID, AlloAcctID, PreAmt, PreLife, Remark1) VALUES ('TFAP1', 'CN01', '" & before & "', '2429', '642', 1200000, 12, N'Thuê kho')")
+        For Each day In {PeriodStart().AddDays(-1), PeriodStart()}
+            Dim sid = JS_NewID()
+            Query("CALL FA_spPreCostAtmp_Save('" & sid & "', '', 'TFAP1', 100000, 1, '642', '', '', '')")
+            Query("CALL FA_spPreCostAllo_Save('', '', '" & day.ToString("yyyy-MM-dd") & "', '', '', '', 'CN01', 'FE', 1, 3, '', 'ADMIN', 2, '" & sid & "')")
+        Next
+        Dim rows = Query("CALL FA_rptPreCostAllo('', '" & JS_PeriodID & "', '', '2429', 0, 0, 1, '" & JS_OutputName & "')")
+        Assert.Equal("1200000 100000 100000 1100000 1000000 10", String.Join(" ", {"PreAmtA", "DepAmtA", "AlloAmtB", "BalAmtA", "BalAmtC", "BalLifeC"}.
+                     Select(Function(c) CDec(rows.Rows(0)(c)).ToString("0"))))
     End Sub
 End Class

@@ -159,4 +159,28 @@ BEGIN
      WHERE p.CardID = CardID AND p.RowID <> IFNULL(RowID, '') AND p.PeriodID1 <= PeriodID2 AND p.PeriodID2 >= PeriodID1;
 END //
 
+-- The cards of an Excel sheet that AP_ImportExcel saved as z<OutputName>_FA_tmpAssetList: an asset code not yet listed gets a new card
+-- with the sheet's columns that the list holds; the sheet's cards come back as FA_spAssetList_Find lists them.
+CREATE PROCEDURE FA_spAssetList_Imp(IN CreatorID VARCHAR(20), IN OutputName VARCHAR(100))
+BEGIN
+    DECLARE tmp VARCHAR(200) DEFAULT CONCAT('z', IFNULL(OutputName, ''), '_FA_tmpAssetList');
+    DECLARE cols TEXT;
+    SELECT GROUP_CONCAT(CONCAT('s.`', c.COLUMN_NAME, '`')) INTO cols
+      FROM information_schema.COLUMNS c
+     WHERE c.TABLE_SCHEMA = DATABASE() AND c.TABLE_NAME = tmp AND c.COLUMN_NAME NOT IN ('CardID', 'CreatorID', 'CreatedDate')
+       AND EXISTS (SELECT 1 FROM information_schema.COLUMNS k
+                    WHERE k.TABLE_SCHEMA = DATABASE() AND k.TABLE_NAME = 'FA_tblAssetList' AND k.COLUMN_NAME = c.COLUMN_NAME);
+    IF cols IS NULL OR FIND_IN_SET('s.`AssetID`', cols) = 0 THEN
+        SIGNAL SQLSTATE '45000' SET MESSAGE_TEXT = 'Bảng Excel không có cột AssetID.';
+    END IF;
+    SET tmp = REPLACE(tmp, '`', '``');
+    SET @FA_sql = CONCAT('INSERT INTO FA_tblAssetList (CardID, ', REPLACE(cols, 's.', ''), ', CreatorID) SELECT FA_fnNewID(), ', cols,
+        ', ? FROM `', tmp, '` s WHERE IFNULL(s.AssetID, '''') <> '''' AND NOT EXISTS (SELECT 1 FROM FA_tblAssetList a WHERE a.AssetID = s.AssetID)');
+    SET @FA_creator = IFNULL(CreatorID, '');
+    PREPARE FA_stmt FROM @FA_sql;
+    EXECUTE FA_stmt USING @FA_creator;
+    DEALLOCATE PREPARE FA_stmt;
+    CALL FA_spAssetList_Find(CreatorID, 'FL', 0, CONCAT('WHERE A.AssetID IN (SELECT s.AssetID FROM `', tmp, '` s)'));
+END //
+
 DELIMITER ;
