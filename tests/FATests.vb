@@ -103,6 +103,17 @@ Public Class FATests
         screen.Close()
     End Sub
 
+    ' FL's print: FA_prtAssetList writes the cards and the preview opens on FL's template.
+    <Fact>
+    Public Sub AssetList_PrintsTheCardsIntoThePreview()
+        NewCard("TFA4", "TFA-04")
+        Dim screen = Session.Open("FL")
+        Session.Press(screen, "btnPrint")
+        Dim report = screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single()
+        Assert.Equal("FRFAFL01", Session.Find(Of Control)(report, "lblMRowID").Text)
+        Assert.Single(Query("SELECT AssetID FROM `z" & JS_OutputName & "_FA_prtAssetList` WHERE AssetID = 'TFA-04'").Rows)
+    End Sub
+
     ' FA51: the opening balance before the period is the start (A); the period's depreciation is its change (B); what is left follows.
     <Fact>
     Public Sub DepreciationReport_SplitsTheStartFromThePeriod_AndShowsWhatIsLeft()
