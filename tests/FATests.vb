@@ -114,6 +114,30 @@ Public Class FATests
         Assert.Single(Query("SELECT AssetID FROM `z" & JS_OutputName & "_FA_prtAssetList` WHERE AssetID = 'TFA-04'").Rows)
     End Sub
 
+    ' FST: a count of a department gets its assets with their book figures (btnGet), saves and comes back with its lines.
+    <Fact>
+    Public Sub AssetCount_GetsTheDepartmentsAssets_SavesAndComesBackWithThem()
+        Query("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, IsDepartment) VALUES ('TFAD', N'Phòng thử', 1)")
+        NewCard("TFA7", "TFA-07C")
+        Query("CALL FA_spAssetMove_Save('', 'TFA7', '2026-01-01', 'CN01', 'TFAD', '', '', '', '', '', '', 'ADMIN', 2)")
+        Voucher("FB", PeriodStart().AddDays(-1), "TFA7", 2400000, 400000, 24, 4)
+        Dim screen = Session.Open("FST")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "cmbBranchID", "CN01")
+        Session.Enter(screen, "cmbDepartID", "TFAD")
+        Session.Enter(screen, "cmbiData", "1")
+        Session.Enter(screen, "txtMemo1", "Kiểm kê thử")
+        Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabDetail")
+        tabs.GetType().GetMethod("RaiseHeaderButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(tabs, {tabs.CustomHeaderButtons(0)})
+        Session.Press(screen, "btnGet")
+        Using Session.Answer(DialogResult.OK)
+            Session.Press(screen, "btnSave")
+        End Using
+        Dim saved = Query("SELECT r.RecordID, a.AssetID, i.FaAmt - i.DepAmt FROM FA_tblRecord r JOIN FA_tblRecordItem i ON i.MRowID = r.MRowID JOIN FA_tblAssetList a ON a.CardID = i.CardID WHERE r.DepartID = 'TFAD' AND r.Memo1 = N'Kiểm kê thử'")
+        Assert.Equal("TFA-07C 2000000", saved.Rows(0)(1) & " " & CDec(saved.Rows(0)(2)).ToString("0"))
+        Query("DELETE FROM FA_tblRecord WHERE DepartID = 'TFAD'")
+    End Sub
+
     ' FA51: the opening balance before the period is the start (A); the period's depreciation is its change (B); what is left follows.
     <Fact>
     Public Sub DepreciationReport_SplitsTheStartFromThePeriod_AndShowsWhatIsLeft()
