@@ -1,7 +1,8 @@
 Imports DevExpress.XtraGrid.Views.Grid
 
-' BM's plans: the sales plan (BMS) entered with its lines, saved and found again on reopening; a second plan of the
-' same branch, period and apply-to code is refused; the sales plan report (BM52) sums the plans' lines.
+' BM's plans: the sales plan (BMS) entered with its lines, saved and found again on reopening; the cash plan (BMC) takes its lines
+' from the receipt/payment types, keeps each amount's sign to its type, and prints; the sales plan report (BM52) sums the plans'
+' lines; the plans against what was done: sales (BM62) against orders and invoices, cash (BM64) against receipts and payments.
 <Collection("Program")>
 Public Class BMTests
     Private Shared Sub Exec(sql As String)
@@ -74,5 +75,104 @@ Public Class BMTests
         Dim grid = Session.Find(Of DevExpress.XtraGrid.Views.Grid.GridView)(screen, "dgbGrid")
         Dim values = String.Join(" ", Enumerable.Range(0, grid.RowCount).Select(Function(i) grid.GetRowCellValue(i, "DetailID") & "=" & CDec(grid.GetRowCellValue(i, "BudgetValue")).ToString("0")))
         Assert.Equal("BMTK=1500000 BMTL=70000", values)
+    End Sub
+
+    ' The lines that a print preview (FR_frmMaster) shows, as one text.
+    Private Shared Function Printed() As String
+        Dim preview = Application.OpenForms.OfType(Of Welvotro.FR.FR_frmMaster).Last()
+        Dim texts As New List(Of String)
+        Dim walk As Action(Of Control) = Sub(c)
+                                             If TypeOf c Is DataGridView Then texts.AddRange(CType(c, DataGridView).Rows.Cast(Of DataGridViewRow).SelectMany(Function(r) r.Cells.Cast(Of DataGridViewCell).Select(Function(x) CStr(If(x.FormattedValue, "")))))
+                                             If TypeOf c Is Label Then texts.Add(c.Text)
+                                             For Each child As Control In c.Controls
+                                                 walk(child)
+                                             Next
+                                         End Sub
+        walk(preview)
+        Return String.Join(" ", texts)
+    End Function
+
+    ' BMC: the types button fills a new plan's lines; a payment's amount above nought is refused, below nought saved; reopened with
+    ' the types' names, and printed.
+    <Fact>
+    Public Sub CashPlanTakesTheTypesKeepsTheSignsAndPrints()
+        Exec("DELETE FROM BM_tblCashDetail") : Exec("DELETE FROM BM_tblCash") : Exec("DELETE FROM CL_tblPRTypeList WHERE PRTypeID LIKE 'BMT%'")
+        Exec("INSERT INTO CL_tblPRTypeList (PRTypeID, PRTypeName1, iPRType) VALUES ('BMT1', 'Thu bán hàng', 1), ('BMT2', 'Chi lương', 2)")
+        Dim screen = Session.Open("BMC")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "txtMemo1", "Ngân sách thử")
+        Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabDetail")
+        tabs.GetType().GetMethod("RaiseHeaderButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(tabs, {tabs.CustomHeaderButtons(0)})
+        Session.Press(screen, "btnPRType")
+        Dim lines = CType(Session.Find(Of GridView)(screen, "dgvDetail").DataSource, DataTable)
+        Dim ours = lines.Select("PRTypeID LIKE 'BMT%'", "PRTypeID")
+        Assert.Equal(2, ours.Length)
+        For Each other In lines.Select("PRTypeID NOT LIKE 'BMT%'") : lines.Rows.Remove(other) : Next
+        ours(0)("BudgetAmt") = 5000000 : ours(1)("BudgetAmt") = 2000000
+        Session.Press(screen, "btnSave")
+        Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM BM_tblCash")))
+        ours(1)("BudgetAmt") = -2000000
+        Session.Press(screen, "btnSave")
+        Assert.Equal(-2000000D, CDec(Scalar("SELECT SUM(BudgetAmt) FROM BM_tblCashDetail WHERE PRTypeID = 'BMT2' AND MRowID <> ''")))
+        screen = Session.Open("BMC")
+        Dim list = Session.Find(Of GridView)(screen, "dgvList")
+        Assert.Equal(3000000D, CDec(list.GetRowCellValue(0, "BudgetAmt")))
+        Dim pages = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabList")
+        pages.SelectedTabPage = Session.Find(Of DevExpress.XtraTab.XtraTabPage)(screen, "pageDoc")
+        Application.DoEvents()
+        Dim reopened = Session.Find(Of GridView)(screen, "dgvDetail")
+        Assert.Equal("Thu bán hàng|Thu nhập Chi lương|Chi phí", String.Join(" ", Enumerable.Range(0, reopened.RowCount).Select(Function(i) reopened.GetRowCellValue(i, "PRTypeName1") & "|" & reopened.GetRowCellValue(i, "iPRTypeText"))))
+        Session.Press(screen, "btnPrint")
+        Assert.Contains("Chi lương", Printed())
+    End Sub
+
+    ' BM62: an item's plan of 1,000,000 against an order of 400,000 dated in the period and due the month after, and an invoice of
+    ' 250,000 in the period: by order date the order counts, by delivery date it falls outside; what remains is the plan less each.
+    <Fact>
+    Public Sub SalesActualCountsOrdersByTheDatePickedAndInvoices()
+        Exec("DELETE FROM BM_tblSalesDetail") : Exec("DELETE FROM BM_tblSales") : Exec("DELETE FROM SM_tblOrderItem WHERE MRowID = 'BMO1'")
+        Exec("DELETE FROM SM_tblOrder WHERE MRowID = 'BMO1'") : Exec("DELETE FROM SM_tblInvoiceItem WHERE MRowID = 'BMG1'")
+        Exec("DELETE FROM IM_tblEntryItem WHERE RowID = 'BMI1'") : Exec("DELETE FROM GA_tblEntry WHERE MRowID = 'BMG1'")
+        Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1) VALUES ('BMTI', 'Hàng thử')")
+        Exec("INSERT INTO BM_tblSales (MRowID, BranchID, PeriodID, ApplyID) VALUES ('BMT1', 'CN01', '" & JS_PeriodID & "', 'IT')")
+        Exec("INSERT INTO BM_tblSalesDetail (MRowID, DetailID, BudgetAmt) VALUES ('BMT1', 'BMTI', 1000000)")
+        Dim p = "(SELECT p.Date1 FROM AD_tblPeriodList p WHERE p.PeriodID = '" & JS_PeriodID & "')"
+        Exec("INSERT INTO SM_tblOrder (MRowID, OrderDate, BranchID) SELECT 'BMO1', " & p & ", 'CN01'")
+        Exec("INSERT INTO SM_tblOrderItem (RowID, MRowID, ItemID, DevDate, BaseAmtBefVat) SELECT 'BMO1', 'BMO1', 'BMTI', DATE_ADD(" & p & ", INTERVAL 40 DAY), 400000")
+        Exec("INSERT INTO GA_tblEntry (MRowID, DocumentDate, BranchID, TransID) SELECT 'BMG1', " & p & ", 'CN01', 'SV'")
+        Exec("INSERT INTO IM_tblEntryItem (RowID, ItemID) VALUES ('BMI1', 'BMTI')")
+        Exec("INSERT INTO SM_tblInvoiceItem (RowID, MRowID, BaseAmtBefVat) VALUES ('BMI1', 'BMG1', 250000)")
+        Dim screen = Session.Open("BM62")
+        Session.Enter(screen, "cmbApplyID", "IT")
+        Session.Enter(screen, "cmbPeriodID1", JS_PeriodID)
+        Session.Enter(screen, "cmbPeriodID2", JS_PeriodID)
+        Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
+        Dim row = Function() String.Join(" ", {"BudgetValue", "ImplmValue", "ActualValue", "ImplmRm", "ActualRm"}.Select(Function(c) CDec(grid.GetRowCellValue(0, c)).ToString("0")))
+        Session.Press(screen, "btnGrid")
+        Assert.Equal(1, grid.RowCount)
+        Assert.Equal("1000000 400000 250000 600000 750000", row())
+        Session.Find(Of Welvotro.AP.AP_Option2)(screen, "AP_Option21").Value = 2
+        Session.Press(screen, "btnGrid")
+        Assert.Equal("1000000 0 250000 1000000 750000", row())
+    End Sub
+
+    ' BM64: a payment type's plan of -90 against a payment voucher of 70 and a receipt entry with no voucher, whose debits (30) count.
+    <Fact>
+    Public Sub CashActualSignsPaymentsAsTheirPlan()
+        Exec("DELETE FROM BM_tblCashDetail") : Exec("DELETE FROM BM_tblCash") : Exec("DELETE FROM CL_tblPRTypeList WHERE PRTypeID LIKE 'BMT%'")
+        Exec("DELETE FROM GA_tblEntryDetail WHERE MRowID LIKE 'BMG%'") : Exec("DELETE FROM CB_tblVoucher WHERE MRowID LIKE 'BMG%'") : Exec("DELETE FROM GA_tblEntry WHERE MRowID LIKE 'BMG%'")
+        Exec("INSERT INTO CL_tblPRTypeList (PRTypeID, PRTypeName1, iPRType) VALUES ('BMT1', 'Thu', 1), ('BMT2', 'Chi', 2)")
+        Exec("INSERT INTO BM_tblCash (MRowID, BranchID, PeriodID) VALUES ('BMT1', 'CN01', '" & JS_PeriodID & "')")
+        Exec("INSERT INTO BM_tblCashDetail (MRowID, PRTypeID, BudgetAmt) VALUES ('BMT1', 'BMT2', -90)")
+        Dim p = "(SELECT p.Date1 FROM AD_tblPeriodList p WHERE p.PeriodID = '" & JS_PeriodID & "')"
+        Exec("INSERT INTO GA_tblEntry (MRowID, DocumentDate, BranchID, PRTypeID) SELECT 'BMG1', " & p & ", 'CN01', 'BMT2' UNION ALL SELECT 'BMG2', " & p & ", 'CN01', 'BMT1'")
+        Exec("INSERT INTO CB_tblVoucher (MRowID, BaseAmt) VALUES ('BMG1', 70)")
+        Exec("INSERT INTO GA_tblEntryDetail (RowID, MRowID, AccountID, Debit) VALUES ('BMG2', 'BMG2', '1111', 30), ('BMG1', 'BMG1', '3341', 70)")
+        Dim screen = Session.Open("BM64")
+        Session.Enter(screen, "cmbPeriodID1", JS_PeriodID)
+        Session.Enter(screen, "cmbPeriodID2", JS_PeriodID)
+        Session.Press(screen, "btnGrid")
+        Dim rows = CType(Session.Find(Of DevExpress.XtraPivotGrid.PivotGridControl)(screen, "PivotGridControl1").DataSource, DataTable)
+        Assert.Equal("BMT1:0/30/-30 BMT2:-90/-70/-20", String.Join(" ", rows.Rows.Cast(Of DataRow).Select(Function(r) r("PRTypeID") & ":" & CDec(r("BudgetAmt")).ToString("0") & "/" & CDec(r("ActualAmt")).ToString("0") & "/" & CDec(r("RemainAmt")).ToString("0"))))
     End Sub
 End Class

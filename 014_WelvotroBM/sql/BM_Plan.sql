@@ -275,7 +275,7 @@ END //
 
 CREATE PROCEDURE BM_spCashDetail_Load(IN MRowID VARCHAR(20), IN IsTemp BOOLEAN)
 BEGIN
-    SELECT d.PRTypeID, IFNULL(pr.PRTypeName1, '') AS PRTypeName1, IFNULL(pr.iPRType, 0) AS iPRType, CASE IFNULL(pr.iPRType, 0) WHEN 1 THEN N'Chi phí' WHEN 2 THEN N'Thu nhập' ELSE '' END AS iPRTypeText, d.BudgetAmt, d.Remark
+    SELECT d.PRTypeID, IFNULL(pr.PRTypeName1, '') AS PRTypeName1, IFNULL(pr.iPRType, 0) AS iPRType, CASE IFNULL(pr.iPRType, 0) WHEN 1 THEN N'Thu nhập' WHEN 2 THEN N'Chi phí' ELSE '' END AS iPRTypeText, d.BudgetAmt, d.Remark
       FROM BM_tblCashDetail d JOIN BM_tblCash h ON h.MRowID = d.MRowID
       LEFT JOIN CL_tblPRTypeList pr ON pr.PRTypeID = d.PRTypeID
      WHERE d.MRowID = IFNULL(MRowID, '') AND d.SessionID = ''
@@ -306,10 +306,10 @@ BEGIN
       FROM CL_tblAccountList a WHERE (a.AccountID LIKE '6%' OR a.AccountID LIKE '8%') AND a.IsLocked = 0 ORDER BY a.AccountID;
 END //
 
--- A new cash plan's lines: one for each open receipt/payment type that is a cost or an income (iPRType 1 or 2).
+-- A new cash plan's lines: one for each open receipt/payment type that is an income or a cost (iPRType 1 receipt, 2 payment).
 CREATE PROCEDURE BM_spCashDetail_Get()
 BEGIN
-    SELECT p.PRTypeID, p.PRTypeName1, p.iPRType, CASE p.iPRType WHEN 1 THEN N'Chi phí' ELSE N'Thu nhập' END AS iPRTypeText,
+    SELECT p.PRTypeID, p.PRTypeName1, p.iPRType, CASE p.iPRType WHEN 1 THEN N'Thu nhập' ELSE N'Chi phí' END AS iPRTypeText,
            0.00 AS BudgetAmt, '' AS Remark
       FROM CL_tblPRTypeList p WHERE p.IsLocked = 0 AND p.iPRType BETWEEN 1 AND 2 ORDER BY p.PRTypeID;
 END //

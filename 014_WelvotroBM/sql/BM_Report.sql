@@ -152,7 +152,7 @@ BEGIN
 END //
 
 -- The cash plans against the receipts and payments entered (GA_tblEntry of a receipt/payment type; the voucher's amount, else
--- the entry's debits), by period and type.
+-- the entry's debits; a payment type's less than nought, as its plan), by period and type.
 CREATE PROCEDURE BM_rptCashActual(IN SessionID VARCHAR(50), IN PeriodID1 VARCHAR(10), IN PeriodID2 VARCHAR(10), IN IsBranch BOOLEAN,
     IN IsReturn BOOLEAN, IN UserID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
@@ -164,10 +164,11 @@ BEGIN
               FROM BM_tblCash c JOIN BM_tblCashDetail d ON d.MRowID = c.MRowID AND d.SessionID = ''
              WHERE BM_fnInReport(SessionID, PeriodID1, PeriodID2, c.BranchID, c.PeriodID)
             UNION ALL
-            SELECT e.PeriodID, IF(IsBranch, e.BranchID, ''), e.PRTypeID, 0,
+            SELECT e.PeriodID, IF(IsBranch, e.BranchID, ''), e.PRTypeID, 0, IF(e.iPRType = 2, -1, 1) *
                    IFNULL((SELECT v.BaseAmt FROM CB_tblVoucher v WHERE v.MRowID = e.MRowID),
                           (SELECT IFNULL(SUM(ed.Debit), 0) FROM GA_tblEntryDetail ed WHERE ed.MRowID = e.MRowID AND ed.SessionID = ''))
-              FROM (SELECT g.MRowID, g.BranchID, g.PRTypeID, BM_fnPeriodOf(g.DocumentDate) AS PeriodID FROM GA_tblEntry g WHERE g.PRTypeID <> '') e
+              FROM (SELECT g.MRowID, g.BranchID, g.PRTypeID, IFNULL(pt.iPRType, 0) AS iPRType, BM_fnPeriodOf(g.DocumentDate) AS PeriodID
+                      FROM GA_tblEntry g LEFT JOIN CL_tblPRTypeList pt ON pt.PRTypeID = g.PRTypeID WHERE g.PRTypeID <> '') e
              WHERE BM_fnInReport(SessionID, PeriodID1, PeriodID2, e.BranchID, e.PeriodID)) y
       LEFT JOIN CL_tblPRTypeList t ON t.PRTypeID = y.PRTypeID
      GROUP BY y.PeriodID, y.BranchID, y.PRTypeID
@@ -198,6 +199,63 @@ BEGIN
      GROUP BY y.PeriodID, y.BranchID, y.AcctID, y.ProjID, y.JobID, y.CostID
      ORDER BY y.PeriodID, y.BranchID, y.AcctID;
     CALL BM_spOutput(OutputName, 'CB_tmpCostActual2', IsReturn);
+END //
+
+DELIMITER ;
+
+-- The plans' prints (ListPrint): the picked plans (CZ_tblSelectedList under SessionID) with their lines, in z<OutputName>_BM_tmp<Plan>.
+DELIMITER //
+
+CREATE PROCEDURE BM_prtSales(IN SessionID VARCHAR(20), IN OutputName VARCHAR(100))
+BEGIN
+    DROP TEMPORARY TABLE IF EXISTS BM_tmpOut;
+    CREATE TEMPORARY TABLE BM_tmpOut AS
+    SELECT h.MRowID, h.BranchID, h.PeriodID, h.ApplyID, h.Memo1, h.Memo2, d.DetailID,
+           CASE WHEN h.ApplyID IN ('IT', 'ID', 'IG') THEN COALESCE(i.ItemName1, g.ItemGrpName1, '') ELSE COALESCE(o.ObjectName1, og.ObjGrpName1, '') END AS DetailName,
+           d.UMID1, d.BudgetQty1, d.UMID2, d.BudgetQty2, d.BudgetAmt, d.Remark
+      FROM BM_tblSales h JOIN BM_tblSalesDetail d ON d.MRowID = h.MRowID AND d.SessionID = ''
+      LEFT JOIN CL_tblItemList i ON h.ApplyID IN ('IT', 'ID') AND i.ItemID = d.DetailID LEFT JOIN CL_tblItemGrp g ON h.ApplyID = 'IG' AND g.ItemGrpID = d.DetailID
+      LEFT JOIN CL_tblObjectList o ON h.ApplyID IN ('OS', 'OJ') AND o.ObjectID = d.DetailID LEFT JOIN CL_tblObjectGrp og ON h.ApplyID = 'OG' AND og.ObjGrpID = d.DetailID
+     WHERE h.MRowID IN (SELECT s.MRowID FROM CZ_tblSelectedList s WHERE s.SessionID = IFNULL(SessionID, ''))
+     ORDER BY h.PeriodID, h.BranchID, h.MRowID, d.RowID;
+    CALL BM_spOutput(OutputName, 'BM_tmpSales', FALSE);
+END //
+
+CREATE PROCEDURE BM_prtPurchase(IN SessionID VARCHAR(20), IN OutputName VARCHAR(100))
+BEGIN
+    DROP TEMPORARY TABLE IF EXISTS BM_tmpOut;
+    CREATE TEMPORARY TABLE BM_tmpOut AS
+    SELECT h.MRowID, h.BranchID, h.PeriodID, h.ApplyID, h.Memo1, h.Memo2, d.DetailID, COALESCE(i.ItemName1, g.ItemGrpName1, '') AS DetailName,
+           d.UMID, d.BudgetQty, d.BudgetAmt, d.Remark
+      FROM BM_tblPurchase h JOIN BM_tblPurchaseDetail d ON d.MRowID = h.MRowID AND d.SessionID = ''
+      LEFT JOIN CL_tblItemList i ON h.ApplyID IN ('IT', 'ID') AND i.ItemID = d.DetailID LEFT JOIN CL_tblItemGrp g ON h.ApplyID = 'IG' AND g.ItemGrpID = d.DetailID
+     WHERE h.MRowID IN (SELECT s.MRowID FROM CZ_tblSelectedList s WHERE s.SessionID = IFNULL(SessionID, ''))
+     ORDER BY h.PeriodID, h.BranchID, h.MRowID, d.RowID;
+    CALL BM_spOutput(OutputName, 'BM_tmpPurchase', FALSE);
+END //
+
+CREATE PROCEDURE BM_prtCash(IN SessionID VARCHAR(20), IN OutputName VARCHAR(100))
+BEGIN
+    DROP TEMPORARY TABLE IF EXISTS BM_tmpOut;
+    CREATE TEMPORARY TABLE BM_tmpOut AS
+    SELECT h.MRowID, h.BranchID, h.PeriodID, h.Memo1, h.Memo2, d.PRTypeID, IFNULL(t.PRTypeName1, '') AS PRTypeName1, d.BudgetAmt, d.Remark
+      FROM BM_tblCash h JOIN BM_tblCashDetail d ON d.MRowID = h.MRowID AND d.SessionID = ''
+      LEFT JOIN CL_tblPRTypeList t ON t.PRTypeID = d.PRTypeID
+     WHERE h.MRowID IN (SELECT s.MRowID FROM CZ_tblSelectedList s WHERE s.SessionID = IFNULL(SessionID, ''))
+     ORDER BY h.PeriodID, h.BranchID, h.MRowID, d.RowID;
+    CALL BM_spOutput(OutputName, 'BM_tmpCash', FALSE);
+END //
+
+CREATE PROCEDURE BM_prtCost(IN SessionID VARCHAR(20), IN OutputName VARCHAR(100))
+BEGIN
+    DROP TEMPORARY TABLE IF EXISTS BM_tmpOut;
+    CREATE TEMPORARY TABLE BM_tmpOut AS
+    SELECT h.MRowID, h.BranchID, h.PeriodID, h.Memo1, h.Memo2, d.AcctID, IFNULL(a.AccountName1, '') AS AcctName, d.ProjID, d.JobID, d.CostID, d.BudgetAmt, d.Remark
+      FROM BM_tblCost h JOIN BM_tblCostDetail d ON d.MRowID = h.MRowID AND d.SessionID = ''
+      LEFT JOIN CL_tblAccountList a ON a.AccountID = d.AcctID
+     WHERE h.MRowID IN (SELECT s.MRowID FROM CZ_tblSelectedList s WHERE s.SessionID = IFNULL(SessionID, ''))
+     ORDER BY h.PeriodID, h.BranchID, h.MRowID, d.RowID;
+    CALL BM_spOutput(OutputName, 'BM_tmpCost', FALSE);
 END //
 
 DELIMITER ;

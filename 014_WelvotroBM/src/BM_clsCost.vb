@@ -199,7 +199,7 @@ Public Class BM_clsCost
     Private Function PrintSP() As Boolean
         With JS_SVR
             .SqlCmdType = CommandType.StoredProcedure
-            .SqlText = "BM_prtCash"
+            .SqlText = "BM_prtCost"
             .SqlParaClear()
             .SqlParaAdd("@SessionID", SessionID)
             .SqlParaAdd("@OutputName", JS_OutputName)

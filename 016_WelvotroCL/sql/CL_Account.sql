@@ -422,7 +422,7 @@ END //
 
 CREATE PROCEDURE CL_spPRTypeList_Find(IN `Where` TEXT)
 BEGIN
-    SET @CL_sql = CONCAT('SELECT q.* FROM (SELECT t.* FROM CL_tblPRTypeList t) q ', CL_fnWhere(`Where`), ' ORDER BY q.PRTypeID');
+    SET @CL_sql = CONCAT('SELECT q.* FROM (SELECT t.*, CASE t.iPRType WHEN 1 THEN N''Thu nhập'' WHEN 2 THEN N''Chi phí'' ELSE '''' END AS iPRTypeText FROM CL_tblPRTypeList t) q ', CL_fnWhere(`Where`), ' ORDER BY q.PRTypeID');
     PREPARE CL_stmt FROM @CL_sql;
     EXECUTE CL_stmt;
     DEALLOCATE PREPARE CL_stmt;
