@@ -2,7 +2,8 @@ Imports DevExpress.XtraGrid.Views.Grid
 
 ' BM's plans: the sales plan (BMS) entered with its lines, saved and found again on reopening; the cash plan (BMC) takes its lines
 ' from the receipt/payment types, keeps each amount's sign to its type, and prints; the sales plan report (BM52) sums the plans'
-' lines; the plans against what was done: sales (BM62) against orders and invoices, cash (BM64) against receipts and payments.
+' lines; the cost plan (BME) takes its lines from the expense accounts and prints; the plans against what was done: sales (BM62)
+' against orders and invoices, cash (BM64) against receipts and payments, cost (BM65) against the entries.
 <Collection("Program")>
 Public Class BMTests
     Private Shared Sub Exec(sql As String)
@@ -174,5 +175,53 @@ Public Class BMTests
         Session.Press(screen, "btnGrid")
         Dim rows = CType(Session.Find(Of DevExpress.XtraPivotGrid.PivotGridControl)(screen, "PivotGridControl1").DataSource, DataTable)
         Assert.Equal("BMT1:0/30/-30 BMT2:-90/-70/-20", String.Join(" ", rows.Rows.Cast(Of DataRow).Select(Function(r) r("PRTypeID") & ":" & CDec(r("BudgetAmt")).ToString("0") & "/" & CDec(r("ActualAmt")).ToString("0") & "/" & CDec(r("RemainAmt")).ToString("0"))))
+    End Sub
+
+    ' BME: the accounts button fills a new cost plan's lines with the expense accounts; saved, reopened with the account's name, and
+    ' printed through its own print.
+    <Fact>
+    Public Sub CostPlanTakesTheAccountsAndPrints()
+        Exec("DELETE FROM BM_tblCostDetail") : Exec("DELETE FROM BM_tblCost")
+        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1) VALUES ('6427', 'Chi phí bằng tiền khác'), ('1111', 'Tiền mặt')")
+        Dim screen = Session.Open("BME")
+        Session.Press(screen, "btnAdd")
+        Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabDetail")
+        tabs.GetType().GetMethod("RaiseHeaderButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(tabs, {tabs.CustomHeaderButtons(0)})
+        Session.Press(screen, "btnCost")
+        Dim lines = CType(Session.Find(Of GridView)(screen, "dgvDetail").DataSource, DataTable)
+        Assert.Empty(lines.Select("AcctID = '1111'"))
+        lines.Select("AcctID = '6427'")(0)("BudgetAmt") = 800000
+        Session.Press(screen, "btnSave")
+        screen = Session.Open("BME")
+        Dim pages = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabList")
+        pages.SelectedTabPage = Session.Find(Of DevExpress.XtraTab.XtraTabPage)(screen, "pageDoc")
+        Application.DoEvents()
+        Dim reopened = Session.Find(Of GridView)(screen, "dgvDetail")
+        Dim i = Enumerable.Range(0, reopened.RowCount).First(Function(n) "6427".Equals(reopened.GetRowCellValue(n, "AcctID")))
+        Assert.Equal("Chi phí bằng tiền khác", reopened.GetRowCellValue(i, "AcctName"))
+        Assert.Equal(800000D, CDec(reopened.GetRowCellValue(i, "BudgetAmt")))
+        Session.Press(screen, "btnPrint")
+        Assert.Contains("Chi phí bằng tiền khác", Printed())
+    End Sub
+
+    ' BM65: the plan's account against the entries' debits less credits on it (an account no plan names stays out); a project
+    ' typed with * keeps only the lines of the projects it fits.
+    <Fact>
+    Public Sub CostActualNetsTheEntriesAndKeepsTheProjectsPicked()
+        Exec("DELETE FROM BM_tblCostDetail") : Exec("DELETE FROM BM_tblCost")
+        Exec("DELETE FROM GA_tblEntryDetail WHERE MRowID LIKE 'BMG%'") : Exec("DELETE FROM GA_tblEntry WHERE MRowID LIKE 'BMG%'")
+        Exec("INSERT INTO BM_tblCost (MRowID, BranchID, PeriodID) VALUES ('BMT1', 'CN01', '" & JS_PeriodID & "')")
+        Exec("INSERT INTO BM_tblCostDetail (MRowID, AcctID, ProjID, BudgetAmt) VALUES ('BMT1', '6427', 'DA1', 500), ('BMT1', '6427', 'XB2', 300)")
+        Dim p = "(SELECT p.Date1 FROM AD_tblPeriodList p WHERE p.PeriodID = '" & JS_PeriodID & "')"
+        Exec("INSERT INTO GA_tblEntry (MRowID, DocumentDate, BranchID) SELECT 'BMG1', " & p & ", 'CN01'")
+        Exec("INSERT INTO GA_tblEntryDetail (RowID, MRowID, AccountID, ProjID, Debit, Credit) VALUES ('BMG1', 'BMG1', '6427', 'DA1', 120, 0), " &
+             "('BMG2', 'BMG1', '6427', 'DA1', 0, 20), ('BMG3', 'BMG1', '1111', 'DA1', 0, 100)")
+        Dim screen = Session.Open("BM65")
+        Session.Enter(screen, "cmbPeriodID1", JS_PeriodID)
+        Session.Enter(screen, "cmbPeriodID2", JS_PeriodID)
+        Session.Find(Of Welvotro.AP.AP_PrintListed)(screen, "AP_ProjList").Text = "DA*"
+        Session.Press(screen, "btnGrid")
+        Dim rows = CType(Session.Find(Of DevExpress.XtraPivotGrid.PivotGridControl)(screen, "PivotGridControl1").DataSource, DataTable)
+        Assert.Equal("6427/DA1:500/100/400", String.Join(" ", rows.Rows.Cast(Of DataRow).Select(Function(r) r("AcctID") & "/" & r("ProjID") & ":" & CDec(r("BudgetAmt")).ToString("0") & "/" & CDec(r("ActualAmt")).ToString("0") & "/" & CDec(r("RemainAmt")).ToString("0"))))
     End Sub
 End Class

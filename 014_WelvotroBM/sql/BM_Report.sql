@@ -28,6 +28,17 @@ BEGIN
                           AND BranchID LIKE REPLACE(l.PrintID, '*', '%')));
 END //
 
+-- Whether Value fits a report's pick box (AP_PrintListed.Text): a pattern with % (empty or % is every code), or <Listed>, the
+-- codes picked into CZ_tblPrintListed under SessionID and ListID.
+CREATE FUNCTION BM_fnInList(SessionID VARCHAR(50), ListID VARCHAR(20), Pattern VARCHAR(100), Value VARCHAR(100))
+RETURNS BOOLEAN READS SQL DATA
+BEGIN
+    IF IFNULL(Pattern, '') IN ('', '%') THEN RETURN TRUE; END IF;
+    IF Pattern <> '<Listed>' THEN RETURN IFNULL(Value, '') LIKE Pattern; END IF;
+    RETURN EXISTS (SELECT 1 FROM CZ_tblPrintListed l WHERE l.SessionID = IFNULL(SessionID, '') AND l.ListID = ListID
+                      AND IFNULL(Value, '') LIKE REPLACE(l.PrintID, '*', '%'));
+END //
+
 -- The sales plans of the apply-to code by period and line: with a unit (UMID) the quantity planned in that unit, else the amount.
 CREATE PROCEDURE BM_rptSalesBudget(IN SessionID VARCHAR(50), IN PeriodID1 VARCHAR(10), IN PeriodID2 VARCHAR(10), IN ApplyID VARCHAR(10),
     IN UMID VARCHAR(20), IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
@@ -69,7 +80,7 @@ BEGIN
     CALL BM_spOutput(OutputName, 'CB_tmpCashBudget2', IsReturn);
 END //
 
--- The cost plans by period and account, project, job and cost item; a project or job given keeps only its lines.
+-- The cost plans by period and account, project, job and cost item; the projects and jobs picked keep only their lines.
 CREATE PROCEDURE BM_rptCostBudget(IN SessionID VARCHAR(50), IN PeriodID1 VARCHAR(10), IN PeriodID2 VARCHAR(10), IN ProjID VARCHAR(50),
     IN JobID VARCHAR(50), IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN UserID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
@@ -81,7 +92,7 @@ BEGIN
       JOIN BM_tblCostDetail d ON d.MRowID = c.MRowID AND d.SessionID = ''
       LEFT JOIN CL_tblAccountList a ON a.AccountID = d.AcctID
      WHERE BM_fnInReport(SessionID, PeriodID1, PeriodID2, c.BranchID, c.PeriodID)
-       AND (IFNULL(ProjID, '') = '' OR d.ProjID = ProjID) AND (IFNULL(JobID, '') = '' OR d.JobID = JobID)
+       AND BM_fnInList(SessionID, 'CLR', ProjID, d.ProjID) AND BM_fnInList(SessionID, 'CLJ', JobID, d.JobID)
      GROUP BY c.PeriodID, IF(IsBranch, c.BranchID, ''), d.AcctID, d.ProjID, d.JobID, d.CostID
      ORDER BY c.PeriodID, BranchID, d.AcctID;
     CALL BM_spOutput(OutputName, 'CB_tmpCostBudget2', IsReturn);
@@ -177,7 +188,7 @@ BEGIN
 END //
 
 -- The cost plans against the costs entered: the debits less the credits of the plans' accounts, by period, account, project,
--- job and cost item; a project or job given keeps only its lines.
+-- job and cost item; the projects and jobs picked keep only their lines.
 CREATE PROCEDURE BM_rptCostActual(IN SessionID VARCHAR(50), IN PeriodID1 VARCHAR(10), IN PeriodID2 VARCHAR(10), IN ProjID VARCHAR(50),
     IN JobID VARCHAR(50), IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN UserID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
@@ -195,7 +206,7 @@ BEGIN
                      WHERE ed.AccountID IN (SELECT cd.AcctID FROM BM_tblCostDetail cd WHERE cd.SessionID = '')) e
              WHERE BM_fnInReport(SessionID, PeriodID1, PeriodID2, e.BranchID, e.PeriodID)) y
       LEFT JOIN CL_tblAccountList a ON a.AccountID = y.AcctID
-     WHERE (IFNULL(ProjID, '') = '' OR y.ProjID = ProjID) AND (IFNULL(JobID, '') = '' OR y.JobID = JobID)
+     WHERE BM_fnInList(SessionID, 'CLR', ProjID, y.ProjID) AND BM_fnInList(SessionID, 'CLJ', JobID, y.JobID)
      GROUP BY y.PeriodID, y.BranchID, y.AcctID, y.ProjID, y.JobID, y.CostID
      ORDER BY y.PeriodID, y.BranchID, y.AcctID;
     CALL BM_spOutput(OutputName, 'CB_tmpCostActual2', IsReturn);

@@ -90,3 +90,15 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('BM62', 'UMID', 'UMID', N'ĐVT', 60, 4, 0, '', 5, 0, 0, 1), ('BM62', 'BudgetValue', 'BudgetValue', N'Kế hoạch', 120, 2, 0, 'n2', 6, 0, 0, 1),
 ('BM62', 'ImplmValue', 'ImplmValue', N'Thực hiện', 120, 2, 0, 'n2', 7, 0, 0, 1), ('BM62', 'ActualValue', 'ActualValue', N'Thực tế', 120, 2, 0, 'n2', 8, 0, 0, 1),
 ('BM62', 'ImplmRm', 'ImplmRm', N'Còn lại (thực hiện)', 120, 2, 0, 'n2', 9, 0, 0, 1), ('BM62', 'ActualRm', 'ActualRm', N'Còn lại (thực tế)', 120, 2, 0, 'n2', 10, 0, 0, 1);
+-- The pivots of the cash and cost plan reports (PivotID = menu code): the lines down, the periods across, the amounts summed.
+-- PivotArea 0 rows, 1 columns, 3 data; FieldType 2 a number in FieldFormat.
+INSERT INTO AP_tblPivotGrid (PivotID, FieldID, FieldName, FieldType, FieldFormat, FieldWidth, PivotArea, PivotIndex, IsVisible) VALUES
+('BM54', 'PRTypeID', N'Lý do', 4, '', 90, 0, 1, 1), ('BM54', 'PRTypeName1', N'Tên lý do', 4, '', 200, 0, 2, 1), ('BM54', 'PeriodID', N'Kỳ', 4, '', 70, 1, 3, 1),
+('BM54', 'BudgetAmt', N'Kế hoạch', 2, 'n0', 110, 3, 4, 1),
+('BM64', 'PRTypeID', N'Lý do', 4, '', 90, 0, 1, 1), ('BM64', 'PRTypeName1', N'Tên lý do', 4, '', 200, 0, 2, 1), ('BM64', 'PeriodID', N'Kỳ', 4, '', 70, 1, 3, 1),
+('BM64', 'BudgetAmt', N'Kế hoạch', 2, 'n0', 110, 3, 4, 1), ('BM64', 'ActualAmt', N'Thực hiện', 2, 'n0', 110, 3, 5, 1), ('BM64', 'RemainAmt', N'Chênh lệch', 2, 'n0', 110, 3, 6, 1),
+('BM55', 'AcctID', N'Tài khoản', 4, '', 90, 0, 1, 1), ('BM55', 'AcctName', N'Tên tài khoản', 4, '', 200, 0, 2, 1), ('BM55', 'ProjID', N'Dự án', 4, '', 80, 0, 3, 1),
+('BM55', 'PeriodID', N'Kỳ', 4, '', 70, 1, 4, 1), ('BM55', 'BudgetAmt', N'Kế hoạch', 2, 'n0', 110, 3, 5, 1),
+('BM65', 'AcctID', N'Tài khoản', 4, '', 90, 0, 1, 1), ('BM65', 'AcctName', N'Tên tài khoản', 4, '', 200, 0, 2, 1), ('BM65', 'ProjID', N'Dự án', 4, '', 80, 0, 3, 1),
+('BM65', 'PeriodID', N'Kỳ', 4, '', 70, 1, 4, 1), ('BM65', 'BudgetAmt', N'Kế hoạch', 2, 'n0', 110, 3, 5, 1), ('BM65', 'ActualAmt', N'Thực hiện', 2, 'n0', 110, 3, 6, 1),
+('BM65', 'RemainAmt', N'Chênh lệch', 2, 'n0', 110, 3, 7, 1);
