@@ -128,7 +128,7 @@ Public Class BMTests
     End Sub
 
     ' BM62: an item's plan of 1,000,000 against an order of 400,000 dated in the period and due the month after, and an invoice of
-    ' 250,000 in the period: by order date the order counts, by delivery date it falls outside; what remains is the plan less each.
+    ' 250,000 in the period: by order date the order counts, by delivery date it falls outside; what remains is the plan less each; printed.
     <Fact>
     Public Sub SalesActualCountsOrdersByTheDatePickedAndInvoices()
         Exec("DELETE FROM BM_tblSalesDetail") : Exec("DELETE FROM BM_tblSales") : Exec("DELETE FROM SM_tblOrderItem WHERE MRowID = 'BMO1'")
@@ -155,6 +155,8 @@ Public Class BMTests
         Session.Find(Of Welvotro.AP.AP_Option2)(screen, "AP_Option21").Value = 2
         Session.Press(screen, "btnGrid")
         Assert.Equal("1000000 0 250000 1000000 750000", row())
+        Session.Press(screen, "btnPrint")
+        Assert.Contains("Hàng thử", Printed())
     End Sub
 
     ' BM64: a payment type's plan of -90 against a payment voucher of 70 and a receipt entry with no voucher, whose debits (30) count.
