@@ -226,4 +226,33 @@ Public Class BMTests
         Dim rows = CType(Session.Find(Of DevExpress.XtraPivotGrid.PivotGridControl)(screen, "PivotGridControl1").DataSource, DataTable)
         Assert.Equal("6427/DA1:500/100/400", String.Join(" ", rows.Rows.Cast(Of DataRow).Select(Function(r) r("AcctID") & "/" & r("ProjID") & ":" & CDec(r("BudgetAmt")).ToString("0") & "/" & CDec(r("ActualAmt")).ToString("0") & "/" & CDec(r("RemainAmt")).ToString("0"))))
     End Sub
+
+    ' BMS's Get: the customers ticked in the picker become the plan's lines, with their names.
+    <Fact>
+    Public Sub SalesPlanGetsTheTickedCustomersAsLines()
+        Exec("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, IsCustomer) VALUES ('BMTK', 'Khách thử', 1)")
+        Dim screen = Session.Open("BMS")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "cmbApplyID", "OJ")
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   Dim f = Application.OpenForms.OfType(Of Welvotro.AP.AP_frmPrintListed).FirstOrDefault(Function(x) x.Visible)
+                                   If f Is Nothing Then Return
+                                   timer.Stop()
+                                   Session.Find(Of JS_FindBar)(f, "JS_FindBar1").Find()
+                                   Dim list = Session.Find(Of JS_GridView)(f, "dgvList")
+                                   For i = 0 To list.RowCount - 1
+                                       If "BMTK".Equals(list.GetRowCellValue(i, "PrintID")) Then list.CheckSelection.SelectRow(i, True)
+                                   Next
+                                   Session.Press(f, "btnSave")
+                                   f.Close()
+                               End Sub
+        timer.Start()
+        Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabDetail")
+        tabs.GetType().GetMethod("RaiseHeaderButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(tabs, {tabs.CustomHeaderButtons(0)})
+        Session.Press(screen, "btnGet")
+        timer.Dispose()
+        Dim lines = CType(Session.Find(Of GridView)(screen, "dgvDetail").DataSource, DataTable)
+        Assert.Equal({"BMTK Khách thử"}, lines.Rows.Cast(Of DataRow).Select(Function(r) r("DetailID") & " " & r("DetailName")).ToArray())
+    End Sub
 End Class

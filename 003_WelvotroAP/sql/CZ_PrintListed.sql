@@ -10,14 +10,17 @@ CREATE TABLE CZ_tblPrintListed (
 
 DELIMITER //
 
+-- Not ticked, typed BOOLEAN: the screens read IsSelected as a Boolean (an INT 1 under Not stays true).
+CREATE FUNCTION CZ_fnUnselected() RETURNS BOOLEAN DETERMINISTIC RETURN FALSE //
+
 CREATE PROCEDURE CZ_spPrintListed_Find(IN FilterID VARCHAR(20), IN MenuID VARCHAR(10), IN UserID VARCHAR(20), IN `Where` TEXT)
 BEGIN
     DECLARE t VARCHAR(64); DECLARE k VARCHAR(64); DECLARE n VARCHAR(64);
     SELECT m.TblName, m.KeyName, IF(m.NameCol = '', m.KeyName, m.NameCol) INTO t, k, n FROM CL_tblIDMap m WHERE m.CLID = FilterID;
     IF t IS NULL THEN
-        SELECT CAST('' AS CHAR(30)) AS PrintID, CAST('' AS CHAR(200)) AS PrintName, FALSE AS IsSelected FROM DUAL WHERE 1 = 0;
+        SELECT CAST('' AS CHAR(30)) AS PrintID, CAST('' AS CHAR(200)) AS PrintName, CZ_fnUnselected() AS IsSelected FROM DUAL WHERE 1 = 0;
     ELSE
-        SET @CZ_sql = CONCAT('SELECT CAST(', k, ' AS CHAR(30)) AS PrintID, ', n, ' AS PrintName, FALSE AS IsSelected FROM ', t, ' ',
+        SET @CZ_sql = CONCAT('SELECT CAST(', k, ' AS CHAR(30)) AS PrintID, ', n, ' AS PrintName, CZ_fnUnselected() AS IsSelected FROM ', t, ' ',
                              IFNULL(`Where`, ''), ' ORDER BY 1');
         PREPARE CZ_stmt FROM @CZ_sql;
         EXECUTE CZ_stmt;
