@@ -274,4 +274,127 @@ BEGIN
     DELETE s FROM HT_tblSeniorDay s WHERE s.JobTitleID = JobTitleID;
 END //
 
+-- ---------------------------------------------------------------- sheets read from Excel (HT_frmImport)
+-- HT_tmpImp's lines (EmpID, WorkDate, ShiftID and the six kinds of hours) as a sheet of the screen MenuID a department (the employee's on Date2).
+-- Lines that can't stand (an employee or a shift not on the lists, a day outside Date1..Date2, a line that another sheet of the screen holds)
+-- come back and nothing is saved; else nothing comes back.
+CREATE PROCEDURE HT_spTime_ImpSave(IN MenuID VARCHAR(10), IN Date1 DATE, IN Date2 DATE, IN CreatorID VARCHAR(20))
+BEGIN
+    CALL HR_spEmpList_OnDate(Date2);
+    DROP TEMPORARY TABLE IF EXISTS HT_tmpImpLine;
+    CREATE TEMPORARY TABLE HT_tmpImpLine AS
+    SELECT i.*, e.EmpRowID, IFNULL(e.BranchID3, '') AS BranchID, IFNULL(e.DepartID3, '') AS DepartID, IFNULL(e.EmpName, '') AS EmpName,
+           CASE WHEN e.EmpRowID IS NULL THEN N'Mã nhân viên chưa có'
+                WHEN i.ShiftID <> '' AND NOT EXISTS (SELECT 1 FROM HT_tblShiftList s WHERE s.ShiftID = i.ShiftID) THEN N'Mã ca chưa có'
+                WHEN i.WorkDate IS NULL OR i.WorkDate NOT BETWEEN Date1 AND Date2 THEN N'Ngày ngoài khoảng nhập'
+                WHEN EXISTS (SELECT 1 FROM HT_tblTimeDetail d JOIN HT_tblTime h ON h.MRowID = d.MRowID
+                              WHERE h.MenuID = MenuID AND d.EmpRowID = e.EmpRowID AND d.WorkDate = i.WorkDate AND d.ShiftID = i.ShiftID) THEN N'Đã có trong phiếu khác'
+                ELSE '' END AS Error
+      FROM HT_tmpImp i LEFT JOIN HR_tmpEmp e ON e.EmpID = i.EmpID;
+    DROP TEMPORARY TABLE IF EXISTS HR_tmpEmp;
+    DROP TEMPORARY TABLE IF EXISTS HT_tmpImp;
+    IF NOT EXISTS (SELECT 1 FROM HT_tmpImpLine l WHERE l.Error <> '') THEN
+        DROP TEMPORARY TABLE IF EXISTS HT_tmpImpSheet;
+        CREATE TEMPORARY TABLE HT_tmpImpSheet AS SELECT DISTINCT l.BranchID, l.DepartID, CAST('' AS CHAR(20)) AS MRowID FROM HT_tmpImpLine l;
+        UPDATE HT_tmpImpSheet h SET h.MRowID = LEFT(REPLACE(UUID(), '-', ''), 20);
+        INSERT INTO HT_tblTime (MRowID, MenuID, BranchID, DepartID, PeriodID, Date1, Date2, Memo1, CreatorID)
+        SELECT h.MRowID, MenuID, h.BranchID, h.DepartID, HT_fnPeriodID(Date1), Date1, Date2, N'Nhập từ Excel', IFNULL(CreatorID, '') FROM HT_tmpImpSheet h;
+        INSERT INTO HT_tblTimeDetail (MRowID, EmpRowID, ShiftID, WorkDate, WorkHour1, WorkHour2, WorkHourT1, WorkHourT2, WorkHourN1, WorkHourN2)
+        SELECT h.MRowID, l.EmpRowID, l.ShiftID, l.WorkDate, l.WorkHour1, l.WorkHour2, l.WorkHourT1, l.WorkHourT2, l.WorkHourN1, l.WorkHourN2
+          FROM HT_tmpImpLine l JOIN HT_tmpImpSheet h ON h.BranchID = l.BranchID AND h.DepartID = l.DepartID;
+        DROP TEMPORARY TABLE IF EXISTS HT_tmpImpSheet;
+    END IF;
+    SELECT l.EmpID, l.EmpName, l.WorkDate, l.ShiftID, l.Error FROM HT_tmpImpLine l WHERE l.Error <> '' ORDER BY l.EmpID, l.WorkDate;
+    DROP TEMPORARY TABLE IF EXISTS HT_tmpImpLine;
+END //
+
+-- The sheet's lines a day (z<OutputName>_HT_tmpTimeVert: EmpID, WorkDate, ShiftID, WorkHour1 time, WorkHour2 product hours).
+CREATE PROCEDURE HT_spTimeVert_Imp(IN MenuID VARCHAR(10), IN Date1 DATE, IN Date2 DATE, IN CreatorID VARCHAR(20), IN OutputName VARCHAR(100))
+BEGIN
+    DROP TEMPORARY TABLE IF EXISTS HT_tmpImp;
+    SET @HT_sql = CONCAT('CREATE TEMPORARY TABLE HT_tmpImp AS SELECT CAST(s.EmpID AS CHAR(20)) AS EmpID, CAST(s.WorkDate AS DATE) AS WorkDate, ',
+                         'CAST(IFNULL(s.ShiftID, '''') AS CHAR(20)) AS ShiftID, CAST(IFNULL(s.WorkHour1, 0) AS DECIMAL(18,2)) AS WorkHour1, ',
+                         'CAST(IFNULL(s.WorkHour2, 0) AS DECIMAL(18,2)) AS WorkHour2, CAST(0 AS DECIMAL(18,2)) AS WorkHourT1, CAST(0 AS DECIMAL(18,2)) AS WorkHourT2, ',
+                         'CAST(0 AS DECIMAL(18,2)) AS WorkHourN1, CAST(0 AS DECIMAL(18,2)) AS WorkHourN2 FROM `z', REPLACE(OutputName, '`', ''), '_HT_tmpTimeVert` s');
+    PREPARE HT_stmt FROM @HT_sql;
+    EXECUTE HT_stmt;
+    DEALLOCATE PREPARE HT_stmt;
+    CALL HT_spTime_ImpSave(MenuID, Date1, Date2, CreatorID);
+END //
+
+-- The sheet's lines an employee, shift and kind of hours (TG, SP, T1, T2, N1, N2) with a column a day of the month
+-- (z<OutputName>_HT_tmpTimeHori: EmpID, ShiftID, TimeID, Day01..Day31), spread over the days Date1..Date2.
+CREATE PROCEDURE HT_spTimeHori_Imp(IN Date1 DATE, IN Date2 DATE, IN CreatorID VARCHAR(20), IN OutputName VARCHAR(100))
+BEGIN
+    DECLARE d DATE DEFAULT Date1;
+    DROP TEMPORARY TABLE IF EXISTS HT_tmpImp;
+    CREATE TEMPORARY TABLE HT_tmpImp (EmpID VARCHAR(20), WorkDate DATE, ShiftID VARCHAR(20), WorkHour1 DECIMAL(18,2), WorkHour2 DECIMAL(18,2),
+                                      WorkHourT1 DECIMAL(18,2), WorkHourT2 DECIMAL(18,2), WorkHourN1 DECIMAL(18,2), WorkHourN2 DECIMAL(18,2));
+    WHILE d <= Date2 DO
+        SET @HT_day = CONCAT('IFNULL(s.`Day', LPAD(DAY(d), 2, '0'), '`, 0)'), @HT_d = d;
+        SET @HT_sql = CONCAT('INSERT INTO HT_tmpImp SELECT s.EmpID, ?, IFNULL(s.ShiftID, ''''), ',
+                             'SUM(IF(s.TimeID = ''TG'', ', @HT_day, ', 0)), SUM(IF(s.TimeID = ''SP'', ', @HT_day, ', 0)), SUM(IF(s.TimeID = ''T1'', ', @HT_day, ', 0)), ',
+                             'SUM(IF(s.TimeID = ''T2'', ', @HT_day, ', 0)), SUM(IF(s.TimeID = ''N1'', ', @HT_day, ', 0)), SUM(IF(s.TimeID = ''N2'', ', @HT_day, ', 0)) ',
+                             'FROM `z', REPLACE(OutputName, '`', ''), '_HT_tmpTimeHori` s GROUP BY s.EmpID, s.ShiftID HAVING SUM(', @HT_day, ') <> 0');
+        PREPARE HT_stmt FROM @HT_sql;
+        EXECUTE HT_stmt USING @HT_d;
+        DEALLOCATE PREPARE HT_stmt;
+        SET d = d + INTERVAL 1 DAY;
+    END WHILE;
+    CALL HT_spTime_ImpSave('HTH', Date1, Date2, CreatorID);
+END //
+
+-- ---------------------------------------------------------------- time lines of a period a kind of hours with a column a day (HT_frmItemEdit)
+-- A line a sheet, employee, shift and kind of hours (TG time, SP product, T1/T2 overtime, N1/N2 night) of the sheets of the period; iRowID is
+-- the first of its day lines, which the save writes back through.
+CREATE PROCEDURE HT_spTimeEdit_Get(IN PeriodID VARCHAR(10), IN BranchID VARCHAR(10), IN DepartID VARCHAR(50), IN EmpID VARCHAR(20))
+BEGIN
+    DECLARE i INT DEFAULT 1;
+    SET @HT_cols = '';
+    WHILE i <= 31 DO
+        SET @HT_cols = CONCAT(@HT_cols, ', CAST(SUM(IF(DAY(Q.WorkDate) = ', i, ', Q.V, 0)) AS DECIMAL(18,2)) AS Day', LPAD(i, 2, '0'));
+        SET i = i + 1;
+    END WHILE;
+    SET @HT_line = 'SELECT d.KeyID, d.MRowID, d.EmpRowID, d.ShiftID, d.WorkDate, ';
+    SET @HT_from = ' FROM HT_tblTimeDetail d JOIN HT_tblTime h ON h.MRowID = d.MRowID JOIN HR_tblEmpList e ON e.EmpRowID = d.EmpRowID WHERE h.PeriodID = ? AND (? = '''' OR h.BranchID = ?) AND (? = '''' OR h.DepartID = ?) AND (? = '''' OR e.EmpID = ?)';
+    SET @HT_sql = CONCAT('SELECT MIN(Q.KeyID) AS iRowID, H.MenuID, Q.MRowID, Q.EmpRowID, E.EmpID, E.EmpName, Q.ShiftID, Q.TimeID', @HT_cols, ' FROM (',
+                         @HT_line, '''TG'' AS TimeID, d.WorkHour1 AS V', @HT_from, ' UNION ALL ', @HT_line, '''SP'', d.WorkHour2', @HT_from, ' UNION ALL ',
+                         @HT_line, '''T1'', d.WorkHourT1', @HT_from, ' UNION ALL ', @HT_line, '''T2'', d.WorkHourT2', @HT_from, ' UNION ALL ',
+                         @HT_line, '''N1'', d.WorkHourN1', @HT_from, ' UNION ALL ', @HT_line, '''N2'', d.WorkHourN2', @HT_from, ') Q ',
+                         'JOIN HT_tblTime H ON H.MRowID = Q.MRowID JOIN HR_tblEmpList E ON E.EmpRowID = Q.EmpRowID ',
+                         'GROUP BY H.MenuID, Q.MRowID, Q.EmpRowID, E.EmpID, E.EmpName, Q.ShiftID, Q.TimeID HAVING SUM(Q.V) <> 0 OR Q.TimeID = ''TG'' ',
+                         'ORDER BY E.EmpID, H.MenuID, Q.ShiftID, Q.TimeID');
+    SET @HT_p = IFNULL(PeriodID, ''), @HT_b = IFNULL(BranchID, ''), @HT_o = IFNULL(DepartID, ''), @HT_e = IFNULL(EmpID, '');
+    PREPARE HT_stmt FROM @HT_sql;
+    EXECUTE HT_stmt USING @HT_p, @HT_b, @HT_b, @HT_o, @HT_o, @HT_e, @HT_e, @HT_p, @HT_b, @HT_b, @HT_o, @HT_o, @HT_e, @HT_e, @HT_p, @HT_b, @HT_b, @HT_o, @HT_o, @HT_e, @HT_e,
+                          @HT_p, @HT_b, @HT_b, @HT_o, @HT_o, @HT_e, @HT_e, @HT_p, @HT_b, @HT_b, @HT_o, @HT_o, @HT_e, @HT_e, @HT_p, @HT_b, @HT_b, @HT_o, @HT_o, @HT_e, @HT_e;
+    DEALLOCATE PREPARE HT_stmt;
+END //
+
+-- Writes a line's days into the kind of hours TimeID on the day lines of its sheet, employee and shift (a day of the sheet's range with no line gets one).
+CREATE PROCEDURE HT_spTimeEdit_Save(IN iRowID BIGINT, IN TimeID VARCHAR(2),
+    IN Day01 DECIMAL(18,2), IN Day02 DECIMAL(18,2), IN Day03 DECIMAL(18,2), IN Day04 DECIMAL(18,2), IN Day05 DECIMAL(18,2), IN Day06 DECIMAL(18,2),
+    IN Day07 DECIMAL(18,2), IN Day08 DECIMAL(18,2), IN Day09 DECIMAL(18,2), IN Day10 DECIMAL(18,2), IN Day11 DECIMAL(18,2), IN Day12 DECIMAL(18,2),
+    IN Day13 DECIMAL(18,2), IN Day14 DECIMAL(18,2), IN Day15 DECIMAL(18,2), IN Day16 DECIMAL(18,2), IN Day17 DECIMAL(18,2), IN Day18 DECIMAL(18,2),
+    IN Day19 DECIMAL(18,2), IN Day20 DECIMAL(18,2), IN Day21 DECIMAL(18,2), IN Day22 DECIMAL(18,2), IN Day23 DECIMAL(18,2), IN Day24 DECIMAL(18,2),
+    IN Day25 DECIMAL(18,2), IN Day26 DECIMAL(18,2), IN Day27 DECIMAL(18,2), IN Day28 DECIMAL(18,2), IN Day29 DECIMAL(18,2), IN Day30 DECIMAL(18,2),
+    IN Day31 DECIMAL(18,2))
+BEGIN
+    DECLARE vM VARCHAR(20); DECLARE vE VARCHAR(20); DECLARE vS VARCHAR(20); DECLARE d DATE; DECLARE d2 DATE; DECLARE v DECIMAL(18,2);
+    SELECT x.MRowID, x.EmpRowID, x.ShiftID, h.Date1, h.Date2 INTO vM, vE, vS, d, d2 FROM HT_tblTimeDetail x JOIN HT_tblTime h ON h.MRowID = x.MRowID WHERE x.KeyID = iRowID;
+    SET @HT_days = JSON_ARRAY(Day01, Day02, Day03, Day04, Day05, Day06, Day07, Day08, Day09, Day10, Day11, Day12, Day13, Day14, Day15, Day16,
+                              Day17, Day18, Day19, Day20, Day21, Day22, Day23, Day24, Day25, Day26, Day27, Day28, Day29, Day30, Day31);
+    WHILE d <= d2 DO
+        SET v = IFNULL(CAST(JSON_VALUE(@HT_days, CONCAT('$[', DAY(d) - 1, ']')) AS DECIMAL(18,2)), 0);
+        IF v <> 0 AND NOT EXISTS (SELECT 1 FROM HT_tblTimeDetail x WHERE x.MRowID = vM AND x.EmpRowID = vE AND x.ShiftID = vS AND x.WorkDate = d) THEN
+            INSERT INTO HT_tblTimeDetail (MRowID, EmpRowID, ShiftID, WorkDate) VALUES (vM, vE, vS, d);
+        END IF;
+        UPDATE HT_tblTimeDetail x
+           SET x.WorkHour1 = IF(TimeID = 'TG', v, x.WorkHour1), x.WorkHour2 = IF(TimeID = 'SP', v, x.WorkHour2), x.WorkHourT1 = IF(TimeID = 'T1', v, x.WorkHourT1),
+               x.WorkHourT2 = IF(TimeID = 'T2', v, x.WorkHourT2), x.WorkHourN1 = IF(TimeID = 'N1', v, x.WorkHourN1), x.WorkHourN2 = IF(TimeID = 'N2', v, x.WorkHourN2)
+         WHERE x.MRowID = vM AND x.EmpRowID = vE AND x.ShiftID = vS AND x.WorkDate = d;
+        SET d = d + INTERVAL 1 DAY;
+    END WHILE;
+END //
+
 DELIMITER ;
