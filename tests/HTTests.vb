@@ -215,4 +215,23 @@ Public Class HTTests
         Next
         Assert.Equal("HTT8,HTTN", CStr(Scalar("SELECT GROUP_CONCAT(ShiftID ORDER BY ShiftID) FROM HT_tblShiftList WHERE ShiftID LIKE 'HTT%'")))
     End Sub
+    ' HTV's Excel import (HT_frmImport, the sheet read into z<OutputName>_HT_tmpTimeVert): a sheet a department, and nothing at all while
+    ' one line names an employee not on the list.
+    <Fact>
+    Public Sub TimeVertImport_MakesTheDepartmentsSheetAndNothingWhileALineIsWrong()
+        Rows()
+        Dim sheet = "`z" & JS_OutputName & "_HT_tmpTimeVert`", day = "'" & Day1.ToString("yyyy-MM-dd") & "'"
+        For Each wrong In {True, False}
+            Exec("CREATE OR REPLACE TABLE " & sheet & " (EmpID VARCHAR(20), WorkDate DATE, ShiftID VARCHAR(20), WorkHour1 DECIMAL(18,2), WorkHour2 DECIMAL(18,2))")
+            Exec("INSERT INTO " & sheet & " VALUES ('HTT1', " & day & ", 'HTT8', 8, 0), ('HTT2', " & day & ", 'HTT8', 6, 0)" & If(wrong, ", ('HTTX', " & day & ", 'HTT8', 8, 0)", ""))
+            Dim screen = Session.Open("HTV")
+            OnDialog(Of HT.HT_frmImport)(Sub(f)
+                                             Using Session.Answer(DialogResult.OK)
+                                                 Session.Press(f, "btnPrint")
+                                             End Using
+                                         End Sub, Sub() Session.Find(Of JS_Button)(screen, "btnTool").MenuStrip.Items("btnExcel").PerformClick())
+            Assert.Equal(If(wrong, "0", "1|HTTD|HTV|Nhập từ Excel|HTT1:8.00,HTT2:6.00"), CStr(Scalar("SELECT IFNULL(CONCAT(COUNT(DISTINCT h.MRowID), '|', MAX(h.DepartID), '|', MAX(h.MenuID), '|', " &
+                "MAX(h.Memo1), '|', GROUP_CONCAT(d.EmpRowID, ':', d.WorkHour1 ORDER BY d.EmpRowID)), '0') FROM HT_tblTime h JOIN HT_tblTimeDetail d ON d.MRowID = h.MRowID")))
+        Next
+    End Sub
 End Class

@@ -216,9 +216,42 @@ BEGIN
     CALL HT_spItem_Imp(OutputName, 'HT_tmpItemVert');
 END //
 
+-- HT22's pieces read from Excel (z<OutputName>_HT_tmpItemVert: EmpID, WorkDate, MachineID, SeriesID, ItemID, StepID, UMID, QtyUM) as a sheet a
+-- department (the employee's on Date2); lines naming an employee, item or series not on the lists, or a day outside Date1..Date2, come back and
+-- nothing is saved; else nothing comes back.
 CREATE PROCEDURE HT_spItemVert_Imp(IN Date1 DATE, IN Date2 DATE, IN CreatorID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
-    CALL HT_spItem_Imp(OutputName, 'HT_tmpItemVert');
+    CALL HR_spEmpList_OnDate(Date2);
+    DROP TEMPORARY TABLE IF EXISTS HT_tmpItem;
+    SET @HT_sql = CONCAT('CREATE TEMPORARY TABLE HT_tmpItem AS SELECT CAST(s.EmpID AS CHAR(20)) AS EmpID, CAST(s.WorkDate AS DATE) AS WorkDate, ',
+                         'CAST(IFNULL(s.MachineID, '''') AS CHAR(50)) AS MachineID, CAST(IFNULL(s.SeriesID, '''') AS CHAR(50)) AS SeriesID, ',
+                         'CAST(IFNULL(s.ItemID, '''') AS CHAR(50)) AS ItemID, CAST(IFNULL(s.StepID, '''') AS CHAR(50)) AS StepID, CAST(IFNULL(s.UMID, '''') AS CHAR(50)) AS UMID, ',
+                         'CAST(IFNULL(s.QtyUM, 0) AS DECIMAL(18,4)) AS QtyUM, e.EmpRowID, IFNULL(e.BranchID3, '''') AS BranchID, IFNULL(e.DepartID3, '''') AS DepartID, ',
+                         'IFNULL(e.EmpName, '''') AS EmpName, CAST('''' AS CHAR(100)) AS Error FROM `z', REPLACE(OutputName, '`', ''), '_HT_tmpItemVert` s ',
+                         'LEFT JOIN HR_tmpEmp e ON e.EmpID = s.EmpID');
+    PREPARE HT_stmt FROM @HT_sql;
+    EXECUTE HT_stmt;
+    DEALLOCATE PREPARE HT_stmt;
+    DROP TEMPORARY TABLE IF EXISTS HR_tmpEmp;
+    UPDATE HT_tmpItem i
+       SET i.Error = CASE WHEN i.EmpRowID IS NULL THEN N'Mã nhân viên chưa có'
+                          WHEN i.ItemID <> '' AND NOT EXISTS (SELECT 1 FROM CL_tblItemList x WHERE x.ItemID = i.ItemID) THEN N'Mã sản phẩm chưa có'
+                          WHEN i.SeriesID <> '' AND NOT EXISTS (SELECT 1 FROM CL_tblItemSeries x WHERE x.SeriesID = i.SeriesID) THEN N'Mã dòng sản phẩm chưa có'
+                          WHEN (i.ItemID = '') = (i.SeriesID = '') THEN N'Nhập dòng sản phẩm hoặc sản phẩm'
+                          WHEN i.WorkDate IS NULL OR i.WorkDate NOT BETWEEN Date1 AND Date2 THEN N'Ngày ngoài khoảng nhập' ELSE '' END;
+    IF NOT EXISTS (SELECT 1 FROM HT_tmpItem i WHERE i.Error <> '') THEN
+        DROP TEMPORARY TABLE IF EXISTS HT_tmpImpSheet;
+        CREATE TEMPORARY TABLE HT_tmpImpSheet AS SELECT DISTINCT i.BranchID, i.DepartID, CAST('' AS CHAR(20)) AS MRowID FROM HT_tmpItem i;
+        UPDATE HT_tmpImpSheet h SET h.MRowID = LEFT(REPLACE(UUID(), '-', ''), 20);
+        INSERT INTO HT_tblItem (MRowID, MenuID, BranchID, DepartID, PeriodID, Date1, Date2, Memo1, CreatorID)
+        SELECT h.MRowID, 'HT22', h.BranchID, h.DepartID, HT_fnPeriodID(Date1), Date1, Date2, N'Nhập từ Excel', IFNULL(CreatorID, '') FROM HT_tmpImpSheet h;
+        INSERT INTO HT_tblItemDetail (MRowID, EmpRowID, WorkDate, MachineID, SeriesID, ItemID, StepID, UMID, QtyUM)
+        SELECT h.MRowID, i.EmpRowID, i.WorkDate, i.MachineID, i.SeriesID, i.ItemID, i.StepID, i.UMID, i.QtyUM
+          FROM HT_tmpItem i JOIN HT_tmpImpSheet h ON h.BranchID = i.BranchID AND h.DepartID = i.DepartID;
+        DROP TEMPORARY TABLE IF EXISTS HT_tmpImpSheet;
+    END IF;
+    SELECT i.EmpID, i.EmpName, i.WorkDate, i.SeriesID, i.ItemID, i.Error FROM HT_tmpItem i WHERE i.Error <> '' ORDER BY i.EmpID, i.WorkDate;
+    DROP TEMPORARY TABLE IF EXISTS HT_tmpItem;
 END //
 
 CREATE PROCEDURE HT_prtItemVert(IN SessionID VARCHAR(20), IN OutputName VARCHAR(100))

@@ -160,7 +160,6 @@ Namespace DevExpress.XtraGrid.Views.Base
             m_list = Nothing : m_dv = Nothing : m_bindingList = Nothing : m_props = Nothing
             m_baseFilter = "" : m_baseSort = ""
             m_unbound.Clear()
-            If m_sourceBs IsNot Nothing Then RemoveHandler m_sourceBs.ListChanged, AddressOf Source_Reset : m_sourceBs = Nothing
             Dim src As Object = DataSource
             Dim member As String = If(m_ownSource Is Nothing AndAlso GridControl IsNot Nothing, GridControl.DataMember, "")
             If TypeOf src Is DataSet Then
@@ -179,13 +178,6 @@ Namespace DevExpress.XtraGrid.Views.Base
                 m_dv = CType(src, DataView)
             ElseIf TypeOf src Is DataView Then
                 Dim v As DataView = CType(src, DataView)
-                m_dv = New DataView(v.Table, v.RowFilter, v.Sort, v.RowStateFilter)
-                m_baseFilter = v.RowFilter : m_baseSort = v.Sort
-            ElseIf TypeOf src Is BindingSource AndAlso TypeOf CType(src, BindingSource).List Is DataView Then
-                ' A table under a BindingSource: the grid filters and sorts a view of its own, so the source's positions stay those of all its rows.
-                m_sourceBs = CType(src, BindingSource)
-                AddHandler m_sourceBs.ListChanged, AddressOf Source_Reset
-                Dim v As DataView = CType(m_sourceBs.List, DataView)
                 m_dv = New DataView(v.Table, v.RowFilter, v.Sort, v.RowStateFilter)
                 m_baseFilter = v.RowFilter : m_baseSort = v.Sort
             ElseIf TypeOf src Is BindingSource Then
@@ -213,12 +205,6 @@ Namespace DevExpress.XtraGrid.Views.Base
                 If m_bindingList IsNot Nothing Then AddHandler m_bindingList.ListChanged, AddressOf List_Changed
             End If
             ApplySortFilterCore(False)
-        End Sub
-
-        ' The BindingSource given another table: the grid shows that table.
-        Private m_sourceBs As BindingSource
-        Private Sub Source_Reset(sender As Object, e As ListChangedEventArgs)
-            If e.ListChangedType = ListChangedType.Reset AndAlso m_dv IsNot Nothing AndAlso TypeOf m_sourceBs.List Is DataView AndAlso CType(m_sourceBs.List, DataView).Table IsNot m_dv.Table Then DataSourceSet()
         End Sub
 
         Private Sub List_Changed(sender As Object, e As ListChangedEventArgs)
