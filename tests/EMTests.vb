@@ -107,4 +107,30 @@ Public Class EMTests
         Assert.All(rows, Sub(r) Assert.Equal("T9M1", CStr(r("MachineID"))))
         Assert.Equal(due, rows.Select(Function(r) CDate(r("PlanDate"))).ToList())
     End Sub
+
+    <Fact>
+    Public Sub PlanReport_ShowsThePickedMachinesLinesWithTheirOrderAndResult()
+        Dim d1 = CDate(Value("SELECT Date1 FROM AD_tblPeriodList WHERE PeriodID = '" & JS_PeriodID & "'"))
+        Exec("DELETE FROM EM_tblMachine WHERE MachineID IN ('T9R1', 'T9R2')")
+        Exec("DELETE FROM EM_tblMasterDetail WHERE MRowID = 'T9RM'")
+        Exec("DELETE FROM EM_tblMaster WHERE MRowID = 'T9RM'")
+        Exec("DELETE FROM EM_tblOrderMac WHERE MRowID = 'T9RO'")
+        Exec("DELETE FROM EM_tblOrder WHERE MRowID = 'T9RO'")
+        Exec("DELETE FROM EM_tblResult WHERE MRowID = 'T9RR'")
+        Exec("INSERT INTO EM_tblMachine (MachineID, MachineName1) VALUES ('T9R1', 'Máy R1'), ('T9R2', 'Máy R2')")
+        Exec("INSERT INTO EM_tblMaster (MRowID, MasterID, BranchID) VALUES ('T9RM', 'T9KH', '" & JS_BranchID & "')")
+        Dim due = d1.AddDays(4).ToString("yyyy-MM-dd")
+        Exec("INSERT INTO EM_tblMasterDetail (MRowID, MachineID, WorkID, PlanDate) VALUES ('T9RM', 'T9R1', 'T9W', '" & due & "'), " &
+             "('T9RM', 'T9R1', 'T9W', '" & d1.AddDays(14).ToString("yyyy-MM-dd") & "'), ('T9RM', 'T9R2', 'T9W', '" & due & "')")
+        Exec("INSERT INTO EM_tblOrder (MRowID, OrderID, OrderDate, WorkID, BranchID) VALUES ('T9RO', 'T9LO', '" & due & "', 'T9W', '" & JS_BranchID & "')")
+        Exec("INSERT INTO EM_tblOrderMac (MRowID, MachineID, PlanDate) VALUES ('T9RO', 'T9R1', '" & due & "')")
+        Exec("INSERT INTO EM_tblResult (MRowID, ResultID, ResultDate, EOMRowID, MachineID, BranchID) VALUES ('T9RR', 'T9KQ', '" & due & "', 'T9RO', 'T9R1', '" & JS_BranchID & "')")
+
+        Dim screen = Session.Open("EM41")
+        Session.Enter(Session.Find(Of Control)(screen, "AP_Machine"), "txtID", "T9R1")
+        Session.Press(screen, "btnGrid")
+        Dim grid = Session.Find(Of JS_GridView)(screen, "dgvGrid")
+        Dim rows = Enumerable.Range(0, grid.RowCount).Select(Function(i) CStr(grid.GetRowCellValue(i, "MachineID")) & "|" & CStr(grid.GetRowCellValue(i, "OrderID"))).ToArray()
+        Assert.Equal({"T9R1|T9LO", "T9R1|"}, rows)
+    End Sub
 End Class
