@@ -132,5 +132,63 @@ Public Class EMTests
         Dim grid = Session.Find(Of JS_GridView)(screen, "dgvGrid")
         Dim rows = Enumerable.Range(0, grid.RowCount).Select(Function(i) CStr(grid.GetRowCellValue(i, "MachineID")) & "|" & CStr(grid.GetRowCellValue(i, "OrderID"))).ToArray()
         Assert.Equal({"T9R1|T9LO", "T9R1|"}, rows)
+
+        ' Its print previews the same rows.
+        Session.Press(screen, "btnPrint")
+        Dim preview = Session.Find(Of Control)(screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single(), "prcFastReport")
+        Dim all As Func(Of Control, IEnumerable(Of Control)) = Nothing
+        all = Function(c) c.Controls.Cast(Of Control).SelectMany(Function(x) all(x)).Concat({c})
+        Dim cells = all(preview).OfType(Of DataGridView).SelectMany(Function(g) g.Rows.Cast(Of DataGridViewRow)).SelectMany(Function(r) r.Cells.Cast(Of DataGridViewCell)).Select(Function(c) CStr(If(c.FormattedValue, ""))).ToList()
+        Assert.Equal(2, cells.Where(Function(c) c = "T9R1").Count())
+        Assert.Contains("T9LO", cells)
+    End Sub
+
+    ''' <summary>A report of EM_rptMaster's screen run for Date1..Date2: the rows it wrote where its pivot and print read them.</summary>
+    Private Shared Function Report(Of T As {EM_rptMaster, New})(d1 As String, d2 As String, cols As String) As String()
+        Dim screen As New T
+        screen.ParaFR = New JS_ParaFR With {.BranchID = JS_BranchID, .Date1 = CDate(d1), .Date2 = CDate(d2), .IsReturn = False}
+        Assert.True(screen.RunSP())
+        screen.Dispose()
+        Dim found As DataTable
+        With JS_SVR
+            .SqlCmdType = CommandType.Text
+            .SqlText = "SELECT CONCAT_WS('|', " & cols & ") FROM [z" & JS_OutputName & "_" & GetType(T).Name & "] WHERE MachineID LIKE 'T9A%'"
+            .SqlParaClear()
+            found = .ReturnDataTable
+        End With
+        Return found.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub Alerts_LeaveOutLinesDoneAndCountTheDaysLateByISOWeekOrMonth()
+        Exec("DELETE FROM EM_tblMasterDetail WHERE MRowID = 'T9AM'")
+        Exec("DELETE FROM EM_tblMaster WHERE MRowID = 'T9AM'")
+        Exec("DELETE FROM EM_tblOrderMac WHERE MRowID IN ('T9AO1', 'T9AO2')")
+        Exec("DELETE FROM EM_tblOrder WHERE MRowID IN ('T9AO1', 'T9AO2')")
+        Exec("DELETE FROM EM_tblResult WHERE MRowID = 'T9AR'")
+        Exec("INSERT IGNORE INTO EM_tblMachine (MachineID, MachineName1) VALUES ('T9A1', 'Máy A1')")
+        Exec("INSERT INTO EM_tblMaster (MRowID, MasterID, BranchID) VALUES ('T9AM', 'T9AM', '" & JS_BranchID & "')")
+        Exec("INSERT INTO EM_tblMasterDetail (MRowID, MachineID, WorkID, PlanDate) VALUES ('T9AM', 'T9A1', 'T9AW', '2024-12-23'), " &
+             "('T9AM', 'T9A1', 'T9AW', '2024-12-30'), ('T9AM', 'T9A1', 'T9AW', '2025-01-10'), ('T9AM', 'T9A1', 'T9AW', '2025-01-12')")
+        Exec("INSERT INTO EM_tblOrder (MRowID, OrderID, OrderDate, WorkID, BranchID) VALUES ('T9AO1', 'T9AO1', '2024-12-20', 'T9AW', '" & JS_BranchID & "'), " &
+             "('T9AO2', 'T9AO2', '2024-12-27', 'T9AW', '" & JS_BranchID & "')")
+        Exec("INSERT INTO EM_tblOrderMac (MRowID, MachineID, PlanDate) VALUES ('T9AO1', 'T9A1', '2024-12-23'), ('T9AO2', 'T9A1', '2024-12-30')")
+        Exec("INSERT INTO EM_tblResult (MRowID, ResultID, ResultDate, EOMRowID, MachineID, BranchID) VALUES ('T9AR', 'T9AR', '2024-12-24', 'T9AO1', 'T9A1', '" & JS_BranchID & "')")
+
+        ' The line of 23/12 is done; 30/12 is ordered, not done, in ISO week 1 of 2025; 12/01 is after the period.
+        Assert.Equal({"2025/W01|T9AO2|11", "2025/W02||0"}, Report(Of EM_rptAlertW)("2024-12-20", "2025-01-10", "AlertID, OrderID, LateDays"))
+        Assert.Equal({"2024/12|T9AO2|11", "2025/01||0"}, Report(Of EM_rptAlertM)("2024-12-20", "2025-01-10", "AlertID, OrderID, LateDays"))
+    End Sub
+
+    <Fact>
+    Public Sub Lifetime_SumsTheHoursRunInThePeriodAndUpToItsEnd()
+        Exec("DELETE FROM EM_tblMachineRun WHERE MachineID = 'T9A2'")
+        Exec("DELETE FROM EM_tblResult WHERE MRowID IN ('T9AL1', 'T9AL2', 'T9AL3')")
+        Exec("INSERT IGNORE INTO EM_tblMachine (MachineID, MachineName1) VALUES ('T9A2', 'Máy A2')")
+        Exec("INSERT INTO EM_tblMachineRun (MachineID, WorkDate, RunHour) VALUES ('T9A2', '2025-02-28', 5), ('T9A2', '2025-03-10', 8), " &
+             "('T9A2', '2025-03-20', 4), ('T9A2', '2025-04-01', 9)")
+        Exec("INSERT INTO EM_tblResult (MRowID, ResultID, ResultDate, MachineID) VALUES ('T9AL1', 'T9AL1', '2025-02-01', 'T9A2'), " &
+             "('T9AL2', 'T9AL2', '2025-03-15', 'T9A2'), ('T9AL3', 'T9AL3', '2025-04-03', 'T9A2')")
+        Assert.Equal({"T9A2|12.00|17.00|1|2025-03-15"}, Report(Of EM_rptLifetime)("2025-03-01", "2025-03-31", "MachineID, RunHour, RunHourTotal, iResult, LastResultDate"))
     End Sub
 End Class

@@ -111,14 +111,14 @@ BEGIN
     CALL EM_spRptOut(OutputName, 'EM_rptLifetime', IsReturn);
 END //
 
--- EM47 (by week, Kind 'W') and EM48 (by month, 'M'): the plans' lines due up to the period's end that no result has done yet,
+-- EM47 (by ISO week, Kind 'W') and EM48 (by month, 'M'): the plans' lines due up to the period's end that no result has done yet,
 -- with the order that took them and the days they are late on the period's end.
 CREATE PROCEDURE EM_spRptAlert(IN SessionID VARCHAR(20), IN BranchID VARCHAR(10), IN Date1 DATE, IN Date2 DATE, IN Kind VARCHAR(1))
 BEGIN
     CALL EM_spRptMachines(SessionID);
     DROP TEMPORARY TABLE IF EXISTS EM_tmpRpt;
     CREATE TEMPORARY TABLE EM_tmpRpt AS
-    SELECT IF(Kind = 'W', CONCAT(YEAR(d.PlanDate - INTERVAL WEEKDAY(d.PlanDate) DAY), '/W', LPAD(WEEK(d.PlanDate, 3), 2, '0')),
+    SELECT IF(Kind = 'W', CONCAT(YEARWEEK(d.PlanDate, 3) DIV 100, '/W', LPAD(YEARWEEK(d.PlanDate, 3) MOD 100, 2, '0')),
               DATE_FORMAT(d.PlanDate, '%Y/%m')) AS AlertID,
            d.PlanDate, d.MachineID, c.MachineName1, c.ModelID, c.DepartID, d.WorkID, IFNULL(w.WorkName1, '') AS WorkName1, m.MasterID,
            IFNULL((SELECT MIN(o.OrderID) FROM EM_tblOrder o JOIN EM_tblOrderMac a ON a.MRowID = o.MRowID AND a.SessionID = ''
