@@ -191,4 +191,12 @@ Public Class EMTests
              "('T9AL2', 'T9AL2', '2025-03-15', 'T9A2'), ('T9AL3', 'T9AL3', '2025-04-03', 'T9A2')")
         Assert.Equal({"T9A2|12.00|17.00|1|2025-03-15"}, Report(Of EM_rptLifetime)("2025-03-01", "2025-03-31", "MachineID, RunHour, RunHourTotal, iResult, LastResultDate"))
     End Sub
+
+    <Fact>
+    Public Sub Order_AddedOnItsScreenStartsOpen()
+        Dim screen = Session.Open("EO")
+        Session.Press(screen, "btnAdd")
+        Assert.Equal("Đang mở", Session.Find(Of Control)(screen, "txtiClosedName").Text)
+        Assert.Equal(JS_BranchID, Session.Find(Of Control)(screen, "cmbBranchID").Text)
+    End Sub
 End Class
