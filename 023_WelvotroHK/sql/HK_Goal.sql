@@ -282,6 +282,39 @@ BEGIN
      ORDER BY g.RowID;
 END //
 
+-- The print rows of the goal sheets picked under SessionID (CZ_tblSelectedList, Func.ListPrt): z<OutputName>_HK_prtGoal, one row an indicator.
+CREATE PROCEDURE HK_prtGoal(IN SessionID VARCHAR(20), IN OutputName VARCHAR(100))
+BEGIN
+    DROP TEMPORARY TABLE IF EXISTS HK_tmpOut;
+    CREATE TEMPORARY TABLE HK_tmpOut AS
+    SELECT g.MRowID, g.BranchID, g.ClassID, IFNULL(c.ClassName1, '') AS ClassName1, g.Periodic, g.PeriodID, g.Memo1, g.Memo2,
+           (SELECT COUNT(*) FROM HK_tblGoalEmp e WHERE e.MRowID = g.MRowID) AS EmpCount,
+           d.Index4ID, IFNULL(i.Index4Name1, '') AS Index4Name1, IFNULL(i.UMName, '') AS UMName, d.ValueG4, d.ScoreG4, d.Remark
+      FROM HK_tblGoal g JOIN CZ_tblSelectedList s ON s.SessionID = SessionID AND s.MRowID = g.MRowID
+      JOIN HK_tblGoalIndex4 d ON d.MRowID = g.MRowID LEFT JOIN HK_tblIndex4 i ON i.Index4ID = d.Index4ID
+      LEFT JOIN HK_tblClassList c ON c.ClassID = g.ClassID
+     ORDER BY g.PeriodID, g.MRowID, d.RowID;
+    CALL HK_spOutput(OutputName, 'HK_prtGoal', 0);
+END //
+
+-- The print rows of the result sheets picked under SessionID: z<OutputName>_HK_prtResult, one row an indicator with its goal and result.
+CREATE PROCEDURE HK_prtResult(IN SessionID VARCHAR(20), IN OutputName VARCHAR(100))
+BEGIN
+    DROP TEMPORARY TABLE IF EXISTS HK_tmpOut;
+    CREATE TEMPORARY TABLE HK_tmpOut AS
+    SELECT h.MRowID, h.GMRowID, h.BranchID, h.ClassID, h.Periodic, h.PeriodID, h.ObjectID,
+           IFNULL(e.EmpID, IFNULL(o.ObjectID, h.ObjectID)) AS ObjID, IFNULL(e.EmpName, IFNULL(o.ObjectName1, '')) AS ObjName, h.Memo1, h.Memo2,
+           d.Index4ID, IFNULL(i.Index4Name1, '') AS Index4Name1, IFNULL(i.UMName, '') AS UMName, IFNULL(gi.ValueG4, 0) AS ValueG4,
+           IFNULL(gi.ScoreG4, 0) AS ScoreG4, d.ValueID, d.ValueR4, d.ScoreR4, d.Remark
+      FROM HK_tblResult h JOIN CZ_tblSelectedList s ON s.SessionID = SessionID AND s.MRowID = h.MRowID
+      JOIN HK_tblResultIndex4 d ON d.MRowID = h.MRowID LEFT JOIN HK_tblIndex4 i ON i.Index4ID = d.Index4ID
+      LEFT JOIN HK_tblGoalIndex4 gi ON gi.MRowID = h.GMRowID AND gi.Index4ID = d.Index4ID
+      LEFT JOIN HR_tblEmpList e ON h.ClassID = 'CL1' AND e.EmpRowID = h.ObjectID
+      LEFT JOIN CL_tblObjectList o ON h.ClassID <> 'CL1' AND o.ObjectID = h.ObjectID
+     ORDER BY h.PeriodID, h.MRowID, d.RowID;
+    CALL HK_spOutput(OutputName, 'HK_prtResult', 0);
+END //
+
 DELIMITER ;
 
 -- Collected values (HK_clsCollect, HKX1): one sheet a branch, period, class, indicator and date, with a value for each object of the goals that hold the indicator.
