@@ -79,4 +79,17 @@ Public Class HKTests
         Assert.NotEqual(1, CType(screen, JS_Form).iStatus)
         Assert.Equal("Lần một", CStr(Scalar("SELECT GROUP_CONCAT(Memo1) FROM HK_tblGoal")))
     End Sub
+    <Fact>
+    Public Sub Goal_PrintsTheSavedSheetsIndicatorsIntoThePreview()
+        Rows()
+        Dim screen = AddGoal("In mục tiêu", 70, 30, "HKT1")
+        Session.Press(screen, "btnPrint")
+        Assert.Equal("HKG1", screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single().ParaFR.ReportID)
+        With JS_SVR
+            .SqlCmdType = CommandType.Text
+            .SqlText = "SELECT CONCAT(Memo1, ' ', Index4ID, ' ', CAST(ScoreG4 AS SIGNED), ' ', EmpCount) FROM `z" & JS_OutputName & "_HK_prtGoal` ORDER BY Index4ID"
+            .SqlParaClear()
+            Assert.Equal({"In mục tiêu HKT1 70 1", "In mục tiêu HKT2 30 1"}, .ReturnDataTable().Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
+        End With
+    End Sub
 End Class
