@@ -23,6 +23,27 @@ Public Class HKTests
         End With
     End Function
 
+    ' Runs work on the dialog of type T once open() shows it; a dialog still open afterwards is cancelled.
+    Private Shared Sub OnDialog(Of T As Form)(work As Action(Of T), open As Action)
+        Dim failed As Exception = Nothing
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   Dim f = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible)
+                                   If f Is Nothing Then Return
+                                   timer.Stop()
+                                   Try
+                                       work(f)
+                                   Catch ex As Exception
+                                       failed = ex
+                                   End Try
+                                   If f.Visible AndAlso f.Modal AndAlso f.DialogResult = DialogResult.None Then f.DialogResult = DialogResult.Cancel
+                               End Sub
+        timer.Start()
+        open()
+        timer.Dispose()
+        If failed IsNot Nothing Then Throw failed
+    End Sub
+
     ' Two indicators, two employees, the class CL1; no goals.
     Private Shared Sub Rows()
         Exec("DELETE FROM HK_tblGoalIndex4") : Exec("DELETE FROM HK_tblGoalEmp") : Exec("DELETE FROM HK_tblGoalObj") : Exec("DELETE FROM HK_tblGoal")
@@ -90,6 +111,27 @@ Public Class HKTests
             .SqlText = "SELECT CONCAT(Memo1, ' ', Index4ID, ' ', CAST(ScoreG4 AS SIGNED), ' ', EmpCount) FROM `z" & JS_OutputName & "_HK_prtGoal` ORDER BY Index4ID"
             .SqlParaClear()
             Assert.Equal({"In mục tiêu HKT1 70 1", "In mục tiêu HKT2 30 1"}, .ReturnDataTable().Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
+        End With
+    End Sub
+
+    ' HKZ3, run on every department and employee (the pickers' '%'): each rating line takes its employee's own result score (class CL1) and its department's group score of the
+    ' rating's period; results of other periods don't count.
+    <Fact>
+    Public Sub RatingCalc_TakesEachStaffMembersAndTheDepartmentsResultScoresOfThePeriod()
+        Exec("DELETE FROM HK_tblRatingDetail") : Exec("DELETE FROM HK_tblRating") : Exec("DELETE FROM HK_tblResultIndex4") : Exec("DELETE FROM HK_tblResult")
+        Rows()
+        Dim p = "'" & JS_PeriodID & "'"
+        Exec("INSERT INTO HK_tblRating (MRowID, DepartID, Periodic, PeriodID) VALUES ('HKTR', 'HKD', 'M', " & p & ")")
+        Exec("INSERT INTO HK_tblRatingDetail (MRowID, EmpRowID) VALUES ('HKTR', 'HKT1'), ('HKTR', 'HKT2')")
+        Exec("INSERT INTO HK_tblResult (MRowID, ClassID, Periodic, PeriodID, ObjectID) VALUES ('HKTR1', 'CL1', 'M', " & p & ", 'HKT1'), " &
+             "('HKTR2', 'CL2', 'M', " & p & ", 'HKD'), ('HKTR3', 'CL1', 'M', '2000/01', 'HKT2')")
+        Exec("INSERT INTO HK_tblResultIndex4 (MRowID, Index4ID, ScoreR4) VALUES ('HKTR1', 'HKT1', 50), ('HKTR1', 'HKT2', 30), ('HKTR2', 'HKT1', 45), ('HKTR3', 'HKT1', 99)")
+        OnDialog(Of HK.HK_frmRating_Calc)(Sub(f) Session.Press(f, "btnPrint"), Sub() Welvotro.AP.AP_Menu.MenuMdi(New JS_MenuAllow With {.MenuID = "HKZ3"}))
+        With JS_SVR
+            .SqlCmdType = CommandType.Text
+            .SqlText = "SELECT CONCAT(EmpRowID, ' ', CAST(ScoreG1 AS SIGNED), ' ', CAST(ScoreG2 AS SIGNED)) FROM HK_tblRatingDetail ORDER BY EmpRowID"
+            .SqlParaClear()
+            Assert.Equal({"HKT1 80 45", "HKT2 0 45"}, .ReturnDataTable().Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
         End With
     End Sub
 End Class

@@ -357,7 +357,7 @@ BEGIN
     UPDATE HK_tblBonusDetail d JOIN HK_tblBonus b ON b.MRowID = d.MRowID
        SET d.AdvanceBonus = d.BonusAmt, b.IsPIT = IFNULL(IsPit, b.IsPIT), b.IsOut = IFNULL(IsOut, b.IsOut)
      WHERE b.IsAdv = 1 AND b.PeriodID2 BETWEEN IFNULL(PeriodID1, '') AND IFNULL(PeriodID2, '')
-       AND (IFNULL(DepartID, '') IN ('', '...') OR b.DepartID = DepartID);
+       AND (IFNULL(DepartID, '') IN ('', '...') OR b.DepartID LIKE DepartID);
 END //
 
 -- The bonus moved to salary (HKZ2): on the sheets whose last period falls in PeriodID1..PeriodID2, each line's bonus less what was advanced.
@@ -367,7 +367,7 @@ BEGIN
     UPDATE HK_tblBonusDetail d JOIN HK_tblBonus b ON b.MRowID = d.MRowID
        SET d.SalaryBonus = d.BonusAmt - d.AdvanceBonus, b.IsPIT = IFNULL(IsPit, b.IsPIT), b.IsOut = IFNULL(IsOut, b.IsOut)
      WHERE b.PeriodID2 BETWEEN IFNULL(PeriodID1, '') AND IFNULL(PeriodID2, '')
-       AND (IFNULL(DepartID, '') IN ('', '...') OR b.DepartID = DepartID);
+       AND (IFNULL(DepartID, '') IN ('', '...') OR b.DepartID LIKE DepartID);
 END //
 
 DELIMITER ;
