@@ -134,4 +134,24 @@ Public Class HKTests
             Assert.Equal({"HKT1 80 45", "HKT2 0 45"}, .ReturnDataTable().Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
         End With
     End Sub
+
+    ' HKZ1 then HKZ2 on the current period: an advance sheet's bonus is all advanced and none is left for salary, a plain
+    ' sheet's bonus all goes to salary; a sheet of another period is left as it was.
+    <Fact>
+    Public Sub BonusAdvanceThenSalary_SplitEachSheetsBonusOfThePeriod()
+        Exec("DELETE FROM HK_tblBonusDetail") : Exec("DELETE FROM HK_tblBonus")
+        Rows()
+        Dim p = "'" & JS_PeriodID & "'"
+        Exec("INSERT INTO HK_tblBonus (MRowID, DepartID, PeriodID1, PeriodID2, IsAdv) VALUES ('HKTA', 'HKD', " & p & ", " & p & ", 1), " &
+             "('HKTB', 'HKD', " & p & ", " & p & ", 0), ('HKTC', 'HKD', '2000/01', '2000/01', 0)")
+        Exec("INSERT INTO HK_tblBonusDetail (MRowID, EmpRowID, BonusAmt) VALUES ('HKTA', 'HKT1', 400), ('HKTB', 'HKT2', 1000), ('HKTC', 'HKT1', 50)")
+        OnDialog(Of HK.HK_frmBonusAdv)(Sub(f) Session.Press(f, "btnPrint"), Sub() Welvotro.AP.AP_Menu.MenuMdi(New JS_MenuAllow With {.MenuID = "HKZ1"}))
+        OnDialog(Of HK.HK_frmBonusCalc)(Sub(f) Session.Press(f, "btnPrint"), Sub() Welvotro.AP.AP_Menu.MenuMdi(New JS_MenuAllow With {.MenuID = "HKZ2"}))
+        With JS_SVR
+            .SqlCmdType = CommandType.Text
+            .SqlText = "SELECT CONCAT(MRowID, ' ', CAST(AdvanceBonus AS SIGNED), ' ', CAST(SalaryBonus AS SIGNED)) FROM HK_tblBonusDetail ORDER BY MRowID"
+            .SqlParaClear()
+            Assert.Equal({"HKTA 400 0", "HKTB 0 1000", "HKTC 0 0"}, .ReturnDataTable().Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
+        End With
+    End Sub
 End Class
