@@ -55,4 +55,61 @@ Public Class SSTests
         again.Rget()
         Assert.Equal(0, again.ListData.Rows.Count)
     End Sub
+
+    ' The scale screen as the stock voucher's F12 opens it: the weight that the scale stand-in (stubs/Scale) sends through
+    ' SerialPort1 is read, the item found by its code is weighed less its packing, and the net is saved on the voucher's
+    ' scale session with the quantities it converts to.
+    <Fact>
+    Public Sub WeightReadFromTheScaleIsSaved()
+        Exec("INSERT IGNORE INTO CL_tblStoreList (StoreID, StoreName1, BranchID, iStore) VALUES ('T9SSK', 'Kho cân thử', '" & JS_BranchID & "', 1)")
+        Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1, UMID1, UMID2, UMID3, Factor1, Factor3, iDecUM2, iDecUM3) " &
+             "VALUES ('T9SSW', 'Cuộn cân thử', 'KG', 'M', 'M', 2, 2, 2, 2)")
+        Exec("DELETE FROM SS_tmpItemScale WHERE StoreID = 'T9SSK'")
+        Dim link = IO.Path.Combine(IO.Path.GetTempPath(), "welvotro-scale-test")
+        Dim exe = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(SSTests).Assembly.Location), "ScaleService.exe")
+        Dim scale = Process.Start(New ProcessStartInfo("mono", """" & exe & """ """ & link & """ 25.5") With {
+                                  .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardInput = True})
+        Try
+            scale.StandardOutput.ReadLine()
+            Call New SS_clsSetup With {.UserID = JS_LoginID, .PortName = link}.DataSave()
+            JS_dtStore = Nothing : Dim stores As New Welvotro.CL.CL_cmbStoreList   ' the stores again, with the one added
+            Dim f As New SS_frmScaleItem With {.SessionID = "T9SSW", .TransIV = "IE", .BranchID = JS_BranchID, .ObjectID1 = "",
+                                               .ObjectID2 = "", .MenuAllow = New JS_MenuAllow With {.MenuID = "IE"}}
+            Dim gross = Session.Find(Of JS_CalcEdit)(f, "nudKgGross")
+            Using Session.Answer(DialogResult.Yes)   ' a port that doesn't open is told in a message
+                f.Show()
+                Dim until = Now.AddSeconds(10)
+                Do While gross.Value = 0 AndAlso Now < until
+                    Application.DoEvents() : Threading.Thread.Sleep(50)
+                Loop
+            End Using
+            Assert.Equal(25.5D, gross.Value)
+            Session.Enter(f, "txtBarcode", "T9SSW")
+            KeyPress(Session.Find(Of Control)(f, "txtBarcode"), Keys.Enter)
+            Session.Enter(f, "cmbStoreID", "T9SSK")
+            Session.Enter(f, "nudKgPack1", 0.5D)
+            Session.Press(f, "btnCalc")
+            Session.Press(f, "btnSave")
+            f.Close()
+            Dim saved = Table("SELECT KgNet, KgPack1, QtyUM1, QtyUM2, QtyUM3 FROM SS_tmpItemScale WHERE StoreID = 'T9SSK'")
+            Assert.Equal(1, saved.Rows.Count)
+            Assert.Equal({25D, 0.5D, 25D, 50D, 50D}, saved.Rows(0).ItemArray.Select(Function(v) CDec(v)).ToArray())
+        Finally
+            scale.Kill()
+        End Try
+    End Sub
+
+    Private Shared Sub KeyPress(ctl As Control, key As Keys)
+        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(ctl, {New KeyEventArgs(key)})
+        Application.DoEvents()
+    End Sub
+
+    Private Shared Function Table(sql As String) As DataTable
+        With JS_SVR
+            .SqlCmdType = CommandType.Text
+            .SqlText = sql
+            .SqlParaClear()
+            Return .ReturnDataTable()
+        End With
+    End Function
 End Class

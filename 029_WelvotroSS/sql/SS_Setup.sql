@@ -2,7 +2,7 @@
 
 CREATE TABLE SS_tblSetup (
     UserID        VARCHAR(20)  NOT NULL PRIMARY KEY,
-    PortName      VARCHAR(20)  NOT NULL DEFAULT 'COM1',
+    PortName      VARCHAR(250) NOT NULL DEFAULT 'COM1',
     Baudrate      INT          NOT NULL DEFAULT 1200,
     Databit       INT          NOT NULL DEFAULT 8,
     Stopbit       INT          NOT NULL DEFAULT 1,
@@ -36,7 +36,7 @@ BEGIN
       LEFT JOIN SS_tblSetup s ON s.UserID = u.UserID;
 END //
 
-CREATE PROCEDURE SS_spSetup_Save(IN UserID VARCHAR(20), IN PortName VARCHAR(20), IN Baudrate INT, IN Databit INT, IN Stopbit INT,
+CREATE PROCEDURE SS_spSetup_Save(IN UserID VARCHAR(20), IN PortName VARCHAR(250), IN Baudrate INT, IN Databit INT, IN Stopbit INT,
     IN Parity INT, IN IsRightToLeft BOOLEAN, IN TagsName VARCHAR(250), IN SplitID VARCHAR(10), IN LabelPrtID VARCHAR(250),
     IN iLabelPrt INT, IN iCountPrt INT, IN IsScrap BOOLEAN, IN IsEmp BOOLEAN, IN IsMac BOOLEAN, IN IsPack BOOLEAN,
     IN IsPause1 BOOLEAN, IN IsPause2 BOOLEAN, IN IsQuant BOOLEAN)
