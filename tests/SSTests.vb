@@ -58,7 +58,7 @@ Public Class SSTests
 
     ' The scale screen as the stock voucher's F12 opens it: the weight that the scale stand-in (stubs/Scale) sends through
     ' SerialPort1 is read, the item found by its code is weighed less its packing, and the net is saved on the voucher's
-    ' scale session with the quantities it converts to.
+    ' scale session with the quantities it converts to; packing heavier than the gross leaves nothing to save.
     <Fact>
     Public Sub WeightReadFromTheScaleIsSaved()
         Exec("INSERT IGNORE INTO CL_tblStoreList (StoreID, StoreName1, BranchID, iStore) VALUES ('T9SSK', 'Kho cân thử', '" & JS_BranchID & "', 1)")
@@ -87,6 +87,9 @@ Public Class SSTests
             Session.Enter(f, "txtBarcode", "T9SSW")
             KeyPress(Session.Find(Of Control)(f, "txtBarcode"), Keys.Enter)
             Session.Enter(f, "cmbStoreID", "T9SSK")
+            Session.Enter(f, "nudKgPack1", 26D)   ' packing heavier than the gross: nothing to save
+            Session.Press(f, "btnCalc")
+            Assert.False(Session.Find(Of Button)(f, "btnSave").Enabled)
             Session.Enter(f, "nudKgPack1", 0.5D)
             Session.Press(f, "btnCalc")
             Session.Press(f, "btnSave")
