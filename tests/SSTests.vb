@@ -24,6 +24,19 @@ Public Class SSTests
             Assert.True(screen.Visible, code)
             screen.Close()
         Next
+        ' The label screens as the entry screens' F11 (weigh again) and F10 (issue labels) open them, their setup read.
+        Dim dialogs As New List(Of JS_Form) From {
+            New SS_frmIdentityRget With {.TransIV = "IE", .BranchID = JS_BranchID, .ObjectID1 = "", .ObjectID2 = "", .StageID = "", .SessionID = "T9SSR"},
+            New SS_frmIdentityWget With {.TransIV = "IE", .BranchID = JS_BranchID, .ObjectID1 = "", .ObjectID2 = "", .StageID = "", .SessionID = "T9SSG"}}
+        For Each dialog In dialogs
+            dialog.MenuAllow = New JS_MenuAllow With {.MenuID = "IE"}
+            Using Session.Answer(DialogResult.Yes)   ' the setup's port COM1 doesn't open here: its message is answered
+                dialog.Show()
+                Application.DoEvents()
+            End Using
+            Assert.True(dialog.Visible, dialog.Name)
+            dialog.Close()
+        Next
     End Sub
 
     ' A label weighed as the Excel screen saves it takes the day's next number; weighed again (Rget) it comes back with its

@@ -12,7 +12,7 @@ Partial Public Class SS_frmIdentityWget
     Public Property ObjectID1 As String
     Public Property ObjectID2 As String
     Public Property StageID As String
-    Private Property Pack As SS_clsPackList
+    Private Property Pack As New SS_clsPackList
     Private Sub IniGrid()
         With Me.dgcItem
             .Dock = DockStyle.Fill

@@ -20,10 +20,10 @@ Partial Public Class SS_frmIdentityWget
 
 
     ' Danh sach nhap kho
-    Private Property List As SS_clsIdentityList
+    Private Property List As New SS_clsIdentityList
 
     ' Setup map
-    Private Property Setup As SS_clsSetup
+    Private Property Setup As New SS_clsSetup
 
     ' Du lieu duoc chon tu kh sang man hinh nhap
     Private Property SelectedRow As DataRow
