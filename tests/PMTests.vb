@@ -1,7 +1,7 @@
 Imports DevExpress.XtraGrid.Views.Grid
 
 ' PM's screens opened from the menu: the purchase receipt (PI) and return (PT) saved with their lines and reopened, their stock
-' lines, and the report screens' layouts.
+' lines, the invoice (PV) that bills a receipt's lines, and the report screens' layouts.
 <Collection("Program")>
 Public Class PMTests
     Private Const Vendor = "T9MV", Item = "T9MI", Store = "T9MK"
@@ -16,11 +16,15 @@ Public Class PMTests
     End Sub
 
     Private Shared Function Rows(sql As String) As String()
+        Return GetTable(sql).Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray()
+    End Function
+
+    Private Shared Function GetTable(sql As String) As DataTable
         With JS_SVR
             .SqlCmdType = CommandType.Text
             .SqlText = sql
             .SqlParaClear()
-            Return .ReturnDataTable().Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray()
+            Return .ReturnDataTable()
         End With
     End Function
 
@@ -36,6 +40,7 @@ Public Class PMTests
         Exec("INSERT IGNORE INTO CL_tblPaymentList (PaymentID, PaymentName1) VALUES ('T9MT', 'Trả sau thử')")
         Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('331', 'Phải trả người bán', 3), ('1331', 'Thuế GTGT được khấu trừ', 4), ('3333', 'Thuế nhập khẩu', 3), ('33312', 'Thuế GTGT hàng nhập khẩu', 3), ('3332', 'Thuế tiêu thụ đặc biệt', 3), ('1561', 'Hàng hóa', 0)")
         For Each id In Rows("SELECT MRowID FROM GA_tblEntry WHERE ObjectID = '" & Vendor & "'")
+            Exec("CALL PM_spInvoice_Del('" & id & "')")
             Exec("CALL PM_spReceive_Del('', '" & id & "', '')")
         Next
         JS_dtObject = Nothing : JS_dtItem = Nothing : JS_dtStore = Nothing : JS_dtOrgl = Nothing : JS_dtUnit = Nothing : JS_dtAcct = Nothing : JS_dtVat = Nothing
@@ -66,11 +71,11 @@ Public Class PMTests
         Return screen
     End Function
 
-    ' Saves a document of TransID for the vendor with one line of qty of the item at price through PM_spReceive_Save, as
-    ' PM_clsReceive.ItemSave and ListSave send it, and returns its MRowID.
-    Private Shared Function SavedDoc(trans As String, qty As Decimal, price As Decimal) As String
+    ' Saves a document of TransID for the vendor with one line of qty of the item at price (taken from the order or receipt line
+    ' takenFrom) through PM_spReceive_Save, as PM_clsReceive.ItemSave and ListSave send it, and returns its MRowID.
+    Private Shared Function SavedDoc(trans As String, qty As Decimal, price As Decimal, Optional takenFrom As String = "") As String
         Dim session = "T9M" & trans
-        Exec("CALL PM_spReceiveTmp_Save('" & session & "', '', '', '', '', '', '', '', '', '" & Item & "', '', '', '', '', 'KG', " & qty & ", " & qty & ", 0, 0, " & price & ", " & qty * price & ", " & qty * price & ", 0, 0, 0, 0, 0, 0, 0, " & qty * price & ", " & qty * price & ", 'T9M10', 0, 0, '" & Store & "', '', '1561', '', '', '', '', 0, '', 1, 'Added')")
+        Exec("CALL PM_spReceiveTmp_Save('" & session & "', '', '', '', '', '', '', '', '" & takenFrom & "', '" & Item & "', '', '', '', '', 'KG', " & qty & ", " & qty & ", 0, 0, " & price & ", " & qty * price & ", " & qty * price & ", 0, 0, 0, 0, 0, 0, 0, " & qty * price & ", " & qty * price & ", 'T9M10', 0, 0, '" & Store & "', '', '1561', '', '', '', '', 0, '', 1, 'Added')")
         With JS_SVR
             .SqlCmdType = CommandType.Text
             .SqlText = "CALL PM_spReceive_Save('', '', CURDATE(), NOW(), 'Thử', '', '" & Vendor & "', '" & JS_BranchID & "', '" & trans & "', 'VND', 1, 1, 3, CURDATE(), '" & Vendor & "', '331', '', '', '1331', '', '', '', '', '', '', 0, " & If(trans = "PT", 1, 0) & ", 1, '', 'ADMIN', 2, '" & trans & "', 4, 0, 1, '" & session & "')"
@@ -79,13 +84,60 @@ Public Class PMTests
         End With
     End Function
 
+    ' Saving the receipt as entered numbers it and stores its line.
     <Fact>
-    Public Sub Receipt_TakesItsHeaderAndLineAndComputesTheLinesAmount()
+    Public Sub Receipt_TakesItsHeaderAndLineAndSavesThem()
         Clear()
         Dim screen = NewReceipt("PI", 5D, 20000D)
         Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
         Assert.Equal("KG 100000", lines.GetRowCellValue(0, "UMID") & " " & CDec(lines.GetRowCellValue(0, "BaseAmtBefVat")).ToString("0"))
         Assert.Equal(Vendor, Session.Find(Of Control)(screen, "slkDebtObjID").Text)
+        Using Session.Answer(DialogResult.Cancel)
+            Session.Press(screen, "btnSave")
+        End Using
+        Assert.Equal({"PI 5 100000"}, Rows("SELECT CONCAT(e.TransID, ' ', CAST(i.QtyUM AS UNSIGNED), ' ', CAST(i.BaseAmtBefVat AS UNSIGNED)) FROM PM_tblReceiveItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID WHERE e.ObjectID = '" & Vendor & "' AND e.DocumentID <> ''"))
+    End Sub
+
+    ' The invoice (PV) takes a receipt's lines and vendor by its number, at the receipt's prices, and saves them; the receipt is then
+    ' invoiced.
+    <Fact>
+    Public Sub Invoice_TakesAReceiptsLinesAndSavesThem()
+        Clear()
+        Dim receipt = SavedDoc("PI", 5D, 20000D)
+        Dim number = Rows("SELECT DocumentID FROM GA_tblEntry WHERE MRowID = '" & receipt & "'")(0)
+        Dim screen = Session.Open("PV")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "slkObjectID", Vendor)
+        Session.Enter(screen, "txtPIID", number)
+        Dim pick = Session.Find(Of Control)(screen, "txtPIID")
+        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(pick, {New KeyEventArgs(Keys.Enter)})
+        For Each value In {"slkStaffID=" & Vendor, "cmbPaymentID=T9MT", "txtMemo1=Hóa đơn thử", "cmbDebtAcctID=331", "cmbVatAcctID=1331"}
+            Session.Enter(screen, value.Split("="c)(0), value.Split("="c)(1))
+        Next
+        Assert.Equal(1, Session.Find(Of GridView)(screen, "dgvItem").RowCount)
+        Using Session.Answer(DialogResult.Cancel)
+            Session.Press(screen, "btnSave")
+        End Using
+        Assert.Equal({"T9M10 100000"}, Rows("SELECT CONCAT(i.VatID, ' ', CAST(i.BaseAmtBefVat AS UNSIGNED)) FROM PM_tblInvoiceItem i JOIN PM_tblReceiveItem r ON r.RowID = i.RowID WHERE r.MRowID = '" & receipt & "'"))
+        Assert.Equal({"1"}, Rows("SELECT IF(PVMRowID = '', 0, 1) FROM PM_tblReceive WHERE MRowID = '" & receipt & "'"))
+    End Sub
+
+    ' A receipt line that an invoice bills is not offered to another; deleting the invoice offers it again.
+    <Fact>
+    Public Sub Invoice_BillsALineOnceAndADeleteFreesIt()
+        Clear()
+        Dim receipt = SavedDoc("PI", 3D, 10000D)
+        Dim number = Rows("SELECT DocumentID FROM GA_tblEntry WHERE MRowID = '" & receipt & "'")(0)
+        Dim offered = "CALL PM_spInvoiceItem_GPI('" & number & "', 1, 1)"
+        Dim line = Rows(offered)(0)
+        Exec("CALL PM_spInvoiceItem_Save('T9MPV', '" & line & "', 10000, 30000, 30000, 0, 0, 0, 0, 0, 0, 0, 30000, 30000, 'T9M10', 3000, 3000, '', '', 0)")
+        Exec("CALL PM_spInvoice_Save('', 'T9MPV1', CURDATE(), 'Thử', '', '" & Vendor & "', '" & JS_BranchID & "', 'PV', 'VND', 1, 1, 3, CURDATE(), '" & Vendor & "', '" & Vendor & "', 'T9MT', '331', '1331', '', 'ADMIN', 2, '', 4, 0, 0, 'T9MPV')")
+        Dim invoice = Rows("SELECT MRowID FROM GA_tblEntry WHERE DocumentID = 'T9MPV1'")(0)
+        Assert.Empty(Rows(offered))
+        Assert.Equal({receipt & " 33000"}, Rows("SELECT CONCAT(r.MRowID, ' ', CAST(i.BaseAmtBefVat + i.BaseAmtVat AS UNSIGNED)) FROM PM_tblInvoiceItem i JOIN PM_tblReceive r ON r.PVMRowID = i.MRowID WHERE i.MRowID = '" & invoice & "'"))
+        Exec("CALL PM_spInvoice_Del('" & invoice & "')")
+        Assert.Equal({line}, Rows(offered))
+        Assert.Equal({""}, Rows("SELECT PVMRowID FROM PM_tblReceive WHERE MRowID = '" & receipt & "'"))
     End Sub
 
     <Fact>
@@ -108,6 +160,52 @@ Public Class PMTests
         Assert.Equal({"100000"}, Rows("SELECT CAST(CostAmt AS UNSIGNED) FROM IM_tblEntryItem WHERE MRowID = '" & receipt & "'"))
         Exec("CALL PM_spReceive_Del('', '" & receipt & "', 'ADMIN')")
         Assert.Equal({"-2"}, Rows("SELECT CAST(IM_fnQtyBal('" & Item & "', '', '', '" & Store & "', '', 1) AS SIGNED)"))
+    End Sub
+
+    ' What a receipt takes of an order line, and a return of a receipt line, leaves the rest to take; the picker's load brings the
+    ' rest in as a new line at its share of the amount.
+    <Fact>
+    Public Sub Pickers_OfferWhatIsLeftOfTheLines()
+        Clear()
+        Exec("DELETE FROM PM_tblOrderItem WHERE MRowID = 'T9MPO'")
+        Exec("REPLACE INTO PM_tblOrder (MRowID, OrderID, OrderDate, ObjectID, TransID, iApp) VALUES ('T9MPO', 'T9MPO', CURDATE(), '" & Vendor & "', 'PO', 3)")
+        Exec("INSERT INTO PM_tblOrderItem (RowID, MRowID, ItemID, UMID, QtyUM, QtyUM1, CostUM, OrglAmt, BaseAmt, OrglAmtBefVat, BaseAmtBefVat, VatID, StoreID) VALUES ('T9MPOD', 'T9MPO', '" & Item & "', 'KG', 10, 10, 20000, 200000, 200000, 200000, 200000, 'T9M10', '" & Store & "')")
+        Dim receipt = SavedDoc("PI", 6D, 20000D, "T9MPOD")
+        Dim line = Rows("SELECT RowID FROM PM_tblReceiveItem WHERE MRowID = '" & receipt & "'")(0)
+        SavedDoc("PT", 2D, 20000D, line)
+        Exec("DELETE FROM CZ_tblSelectedList WHERE SessionID = 'T9MGET'")
+        Exec("DELETE FROM CZ_tblItemList WHERE SessionID = 'T9MGET'")
+        Exec("INSERT INTO CZ_tblSelectedList (SessionID, MRowID) VALUES ('T9MGET', 'T9MPO'), ('T9MGET', '" & receipt & "')")
+        Exec("INSERT INTO CZ_tblItemList (SessionID, dRowID) VALUES ('T9MGET', 'T9MPOD')")
+        Using table = GetTable("CALL PM_spReceiveItem_GPO('T9MGET', 'PI', 0)")
+            Assert.Equal("T9MPOD 4", CStr(table.Rows.Cast(Of DataRow).Single()("PODRowID")) & " " & CDec(table.Rows(0)("QtyBal")).ToString("0"))
+        End Using
+        Using table = GetTable("CALL PM_spReceiveItem_GPO('T9MGET', 'PI', 1)")
+            Assert.Equal("4 80000 T9MPO", CDec(table.Rows(0)("QtyUM")).ToString("0") & " " & CDec(table.Rows(0)("BaseAmtBefVat")).ToString("0") & " " & CStr(table.Rows(0)("POID")))
+        End Using
+        Using table = GetTable("CALL PM_spReceiveItem_GPI('T9MGET', 0)")
+            Assert.Equal(line & " 4", CStr(table.Rows(0)("PODRowID")) & " " & CDec(table.Rows(0)("QtyBal")).ToString("0"))
+        End Using
+    End Sub
+
+    ' The purchase reports show, for the period and the vendor, the receipt of 5 and the return of 2 that its documents hold.
+    <Theory>
+    <InlineData("PM11", "PI", "MRowID", "BaseAmtAftVat", "100000")>
+    <InlineData("PM12", "PI", "MRowID", "QtyUM", "5")>
+    <InlineData("PM13", "", "ItemID", "QtyUM1", "3")>
+    <InlineData("PM15", "PT", "MRowID", "BaseAmtBefVat", "40000")>
+    Public Sub Report_ShowsTheVendorsReceiptsAndReturns(code As String, doc As String, key As String, field As String, expected As String)
+        Clear()
+        Dim docs = {SavedDoc("PI", 5D, 20000D), SavedDoc("PT", 2D, 20000D)}
+        Dim value = If(doc = "PI", docs(0), If(doc = "PT", docs(1), Item))
+        Dim screen = Session.Open(code)
+        Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date1 = Today
+        Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date2 = Today
+        Session.Find(Of Welvotro.AP.AP_ucPrintListed)(screen, "AP_ObjListed1").Text = Vendor
+        Session.Press(screen, "btnGrid")
+        Dim rows = Session.Find(Of GridView)(screen, "dgbGrid")
+        Dim row = Enumerable.Range(0, rows.RowCount).Single(Function(i) CStr(rows.GetRowCellValue(i, key)) = value)
+        Assert.Equal(expected, CDec(rows.GetRowCellValue(row, field)).ToString("0.##"))
     End Sub
 
     ' The screens of PM that lay out their grids from start-up rows open from the menu with no error.

@@ -77,7 +77,8 @@ ALTER TABLE PM_tmpReceiveItem ADD SessionID VARCHAR(20) NOT NULL FIRST, ADD IsDe
 
 DELIMITER //
 
--- The documents of TransID that Where (alias G = the document) selects, with the fields the header binds and the lines' totals.
+-- The documents of TransID (PV, PT: also the receipts that an invoice bills or a return takes back) that Where (alias G = the
+-- document) selects, with the fields the header binds and the lines' totals.
 CREATE PROCEDURE PM_spReceive_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
     SET @PM_TransID = TransID;
@@ -98,10 +99,10 @@ BEGIN
         '(SELECT IFNULL(SUM(d.OrglAmtBefVat + d.OrglAmtVat), 0) FROM PM_tblReceiveItem d WHERE d.MRowID = e.MRowID) AS OrglAmt, ',
         '(SELECT IFNULL(SUM(d.BaseAmtBefVat + d.BaseAmtVat), 0) FROM PM_tblReceiveItem d WHERE d.MRowID = e.MRowID) AS BaseAmt ',
         'FROM GA_tblEntry e JOIN PM_tblReceive r ON r.MRowID = e.MRowID LEFT JOIN GA_tblEntryDev v ON v.MRowID = e.MRowID AND v.SessionID = '''' ',
-        'LEFT JOIN CL_tblObjectList o ON o.ObjectID = e.ObjectID WHERE e.TransID = ?) G ',
+        'LEFT JOIN CL_tblObjectList o ON o.ObjectID = e.ObjectID WHERE e.TransID = ? OR (? IN (''PV'', ''PT'') AND e.TransID IN (''PI'', ''PT''))) G ',
         IFNULL(`Where`, ''), ' ORDER BY G.DocumentDate, G.DocumentID');
     PREPARE PM_stmt FROM @PM_sql;
-    EXECUTE PM_stmt USING @PM_TransID;
+    EXECUTE PM_stmt USING @PM_TransID, @PM_TransID;
     DEALLOCATE PREPARE PM_stmt;
 END //
 

@@ -14,7 +14,7 @@ SELECT g.GridID, IF(c.ColName = 'OrderID', 'DocumentID', IF(c.ColName = 'OrderDa
        IF(c.ColName = 'OrderID', N'Số phiếu', c.GridCaption), c.ColWidth, c.ColType, c.ColEditor, c.ColFormat, c.ColIndex, c.IsSum, c.IsAllowEdit, c.IsVisible
   FROM AP_tblGridColu c JOIN (SELECT 'PO' AS PO, 'PI' AS GridID UNION ALL SELECT 'PO', 'PT' UNION ALL SELECT 'POI', 'PII' UNION ALL SELECT 'POI', 'PTI'
                               UNION ALL SELECT 'POX', 'PIX' UNION ALL SELECT 'POX', 'PTX') g ON g.PO = c.GridID
- WHERE c.ColName NOT IN ('SOID', 'DevDate');
+ WHERE c.ColName NOT IN ('SOID', 'DevDate', 'ProjID');
 INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex, IsSum, IsAllowEdit, IsVisible)
 SELECT g.GridID, x.ColName, x.ColName, x.Caption, x.ColWidth, x.ColType, x.ColEditor, '', x.ColIndex, 0, x.IsAllowEdit, x.IsVisible
   FROM (SELECT 'PII' AS GridID UNION ALL SELECT 'PTI') g,

@@ -1,0 +1,124 @@
+-- What a receipt (PI) or a return (PT) takes in from the documents before it (PM_frmReceiveGPO, PM_frmReturnGPI, PM_clsReceiveGet,
+-- PM_clsReceive.ItemPO_Get/ItemPI_Get): the lines of the orders (PO) still to receive, and the lines of the receipts still to return.
+-- The picker lists them for the documents picked under SessionID (CZ_tblSelectedList); IsLoad takes the lines ticked
+-- (CZ_tblItemList.dRowID) as new lines of the screen, for the balance, in PM_spReceiveItem_Load's columns.
+
+DELIMITER //
+
+-- The lines of the orders picked, with what receipts took of them and the balance to receive.
+CREATE PROCEDURE PM_spReceiveItem_GPO(IN SessionID VARCHAR(20), IN TransID VARCHAR(10), IN IsLoad BOOLEAN)
+BEGIN
+    DROP TEMPORARY TABLE IF EXISTS PM_tmpGet;
+    CREATE TEMPORARY TABLE PM_tmpGet AS
+    SELECT d.RowID AS PODRowID, d.MRowID AS POMRowID, o.OrderID AS POID, o.OrderDate, d.DevDate, d.ItemID, IFNULL(c.ItemName1, '') AS ItemName1,
+           d.ColorID, d.SizeID, d.AbcID, d.UMID, d.QtyUM, IFNULL(r.QtyRec, 0) AS QtyRec, d.QtyUM - IFNULL(r.QtyRec, 0) AS QtyBal, d.CostUM,
+           d.BaseAmt, d.VatID, d.StoreID, d.Remark1, d.SOMRowID, d.MPMRowID
+      FROM PM_tblOrderItem d JOIN PM_tblOrder o ON o.MRowID = d.MRowID
+      LEFT JOIN CL_tblItemList c ON c.ItemID = d.ItemID
+      LEFT JOIN (SELECT i.PODRowID, SUM(i.QtyUM) AS QtyRec FROM PM_tblReceiveItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID
+                  WHERE e.TransID = 'PI' AND i.PODRowID <> '' GROUP BY i.PODRowID) r ON r.PODRowID = d.RowID
+     WHERE d.MRowID IN (SELECT s.MRowID FROM CZ_tblSelectedList s WHERE s.SessionID = SessionID)
+       AND d.QtyUM - IFNULL(r.QtyRec, 0) > 0;
+    IF IFNULL(IsLoad, 0) THEN
+        DELETE t FROM PM_tmpReceiveItem t WHERE t.SessionID = SessionID;
+        INSERT INTO PM_tmpReceiveItem (SessionID, RowID, MRowID, SOMRowID, MPMRowID, POMRowID, PODRowID, ItemID, ColorID, SizeID, AbcID, UMID,
+               QtyUM, QtyUM1, QtyUM2, QtyUM3, CostUM, OrglAmt, BaseAmt, PercentDis, OrglAmtDis, BaseAmtDis, OrglAmtTax, BaseAmtTax, OrglAmtEcs,
+               BaseAmtEcs, OrglAmtBefVat, BaseAmtBefVat, VatID, OrglAmtVat, BaseAmtVat, StoreID, IvmAcctID, Remark1, Remark2, iRow)
+        SELECT SessionID, PM_fnNewID(), '', d.SOMRowID, d.MPMRowID, d.MRowID, d.RowID, d.ItemID, d.ColorID, d.SizeID, d.AbcID, d.UMID, g.QtyBal,
+               d.QtyUM1 * g.QtyBal / d.QtyUM, d.QtyUM2 * g.QtyBal / d.QtyUM, d.QtyUM3 * g.QtyBal / d.QtyUM, d.CostUM,
+               d.OrglAmt * g.QtyBal / d.QtyUM, d.BaseAmt * g.QtyBal / d.QtyUM, d.PercentDis, d.OrglAmtDis * g.QtyBal / d.QtyUM,
+               d.BaseAmtDis * g.QtyBal / d.QtyUM, d.OrglAmtTax * g.QtyBal / d.QtyUM, d.BaseAmtTax * g.QtyBal / d.QtyUM,
+               d.OrglAmtEcs * g.QtyBal / d.QtyUM, d.BaseAmtEcs * g.QtyBal / d.QtyUM, d.OrglAmtBefVat * g.QtyBal / d.QtyUM,
+               d.BaseAmtBefVat * g.QtyBal / d.QtyUM, d.VatID, d.OrglAmtVat * g.QtyBal / d.QtyUM, d.BaseAmtVat * g.QtyBal / d.QtyUM,
+               IF(d.StoreID = '', IFNULL(c.StoreID, ''), d.StoreID), IFNULL(c.IvmAcctID, ''), d.Remark1, d.Remark2, d.iRow
+          FROM PM_tmpGet g JOIN PM_tblOrderItem d ON d.RowID = g.PODRowID LEFT JOIN CL_tblItemList c ON c.ItemID = d.ItemID
+         WHERE g.PODRowID IN (SELECT l.dRowID FROM CZ_tblItemList l WHERE l.SessionID = SessionID);
+        CALL PM_spReceiveItem_Load('', TransID, SessionID, TRUE);
+        DELETE t FROM PM_tmpReceiveItem t WHERE t.SessionID = SessionID;
+    ELSE
+        SELECT g.* FROM PM_tmpGet g ORDER BY g.OrderDate, g.POID, g.PODRowID;
+    END IF;
+    DROP TEMPORARY TABLE PM_tmpGet;
+END //
+
+-- The lines of the receipts picked, with what returns took of them and the balance to return (PODRowID: the receipt line).
+CREATE PROCEDURE PM_spReceiveItem_GPI(IN SessionID VARCHAR(20), IN IsLoad BOOLEAN)
+BEGIN
+    DROP TEMPORARY TABLE IF EXISTS PM_tmpGet;
+    CREATE TEMPORARY TABLE PM_tmpGet AS
+    SELECT d.RowID AS PODRowID, d.MRowID AS PIMRowID, e.DocumentID AS PIID, e.DocumentDate AS PIDate, d.ItemID,
+           IFNULL(c.ItemName1, '') AS ItemName1, d.ColorID, d.SizeID, d.AbcID, d.LotID, d.UMID, d.QtyUM, IFNULL(r.QtyRet, 0) AS QtyRet,
+           d.QtyUM - IFNULL(r.QtyRet, 0) AS QtyBal, d.CostUM, d.BaseAmt, d.VatID, d.StoreID, d.Remark1
+      FROM PM_tblReceiveItem d JOIN GA_tblEntry e ON e.MRowID = d.MRowID
+      LEFT JOIN CL_tblItemList c ON c.ItemID = d.ItemID
+      LEFT JOIN (SELECT i.PODRowID, SUM(i.QtyUM) AS QtyRet FROM PM_tblReceiveItem i JOIN GA_tblEntry t ON t.MRowID = i.MRowID
+                  WHERE t.TransID = 'PT' AND i.PODRowID <> '' GROUP BY i.PODRowID) r ON r.PODRowID = d.RowID
+     WHERE e.TransID = 'PI' AND d.MRowID IN (SELECT s.MRowID FROM CZ_tblSelectedList s WHERE s.SessionID = SessionID)
+       AND d.QtyUM - IFNULL(r.QtyRet, 0) > 0;
+    IF IFNULL(IsLoad, 0) THEN
+        DELETE t FROM PM_tmpReceiveItem t WHERE t.SessionID = SessionID;
+        INSERT INTO PM_tmpReceiveItem (SessionID, RowID, MRowID, SOMRowID, MPMRowID, POMRowID, PIMRowID, PODRowID, ItemID, ColorID, SizeID, AbcID,
+               LotID, UMID, QtyUM, QtyUM1, QtyUM2, QtyUM3, CostUM, OrglAmt, BaseAmt, PercentDis, OrglAmtDis, BaseAmtDis, OrglAmtTax, BaseAmtTax,
+               OrglAmtEcs, BaseAmtEcs, OrglAmtBefVat, BaseAmtBefVat, VatID, OrglAmtVat, BaseAmtVat, StoreID, LocalID, IvmAcctID, Remark1, Remark2,
+               iRow)
+        SELECT SessionID, PM_fnNewID(), '', d.SOMRowID, d.MPMRowID, d.POMRowID, d.MRowID, d.RowID, d.ItemID, d.ColorID, d.SizeID, d.AbcID,
+               d.LotID, d.UMID, g.QtyBal, d.QtyUM1 * g.QtyBal / d.QtyUM, d.QtyUM2 * g.QtyBal / d.QtyUM, d.QtyUM3 * g.QtyBal / d.QtyUM, d.CostUM,
+               d.OrglAmt * g.QtyBal / d.QtyUM, d.BaseAmt * g.QtyBal / d.QtyUM, d.PercentDis, d.OrglAmtDis * g.QtyBal / d.QtyUM,
+               d.BaseAmtDis * g.QtyBal / d.QtyUM, d.OrglAmtTax * g.QtyBal / d.QtyUM, d.BaseAmtTax * g.QtyBal / d.QtyUM,
+               d.OrglAmtEcs * g.QtyBal / d.QtyUM, d.BaseAmtEcs * g.QtyBal / d.QtyUM, d.OrglAmtBefVat * g.QtyBal / d.QtyUM,
+               d.BaseAmtBefVat * g.QtyBal / d.QtyUM, d.VatID, d.OrglAmtVat * g.QtyBal / d.QtyUM, d.BaseAmtVat * g.QtyBal / d.QtyUM,
+               d.StoreID, d.LocalID, d.IvmAcctID, d.Remark1, d.Remark2, d.iRow
+          FROM PM_tmpGet g JOIN PM_tblReceiveItem d ON d.RowID = g.PODRowID
+         WHERE g.PODRowID IN (SELECT l.dRowID FROM CZ_tblItemList l WHERE l.SessionID = SessionID);
+        CALL PM_spReceiveItem_Load('', 'PT', SessionID, TRUE);
+        DELETE t FROM PM_tmpReceiveItem t WHERE t.SessionID = SessionID;
+    ELSE
+        SELECT g.* FROM PM_tmpGet g ORDER BY g.PIDate, g.PIID, g.PODRowID;
+    END IF;
+    DROP TEMPORARY TABLE PM_tmpGet;
+END //
+
+-- The order numbered POID with its header, for the screens that take its lines.
+CREATE PROCEDURE PM_spOrder_Get(IN POID VARCHAR(50))
+BEGIN
+    SELECT o.* FROM PM_tblOrder o WHERE o.OrderID = POID LIMIT 1;
+END //
+
+DELIMITER ;
+
+-- What an order (PO) takes from the purchase requests (PM_frmOrderGPR, PM_clsOrder.ItemPR_Get): the lines of the requests picked
+-- under SessionID with what orders took of them and the balance (in the item's stock unit); IsLoad takes the lines ticked as new
+-- lines of the order, in PM_spOrderItem_Load's columns.
+DELIMITER //
+
+CREATE PROCEDURE PM_spOrderItem_GPR(IN SessionID VARCHAR(20), IN IsLoad BOOLEAN)
+BEGIN
+    DROP TEMPORARY TABLE IF EXISTS PM_tmpGet;
+    CREATE TEMPORARY TABLE PM_tmpGet AS
+    SELECT d.RowID AS PRDRowID, d.MRowID AS PRMRowID, q.RequestID AS PRID, q.RequestDate, d.DevDate, d.ItemID, IFNULL(c.ItemName1, '') AS ItemName1,
+           IFNULL(c.UMID1, '') AS UMID, d.QtyUM1, IFNULL(o.QtyOrd, 0) AS QtyOrd, d.QtyUM1 - IFNULL(o.QtyOrd, 0) AS QtyBal, d.CostUM1,
+           d.StoreID, d.Remark1
+      FROM PM_tblRequestItem d JOIN PM_tblRequest q ON q.MRowID = d.MRowID
+      LEFT JOIN CL_tblItemList c ON c.ItemID = d.ItemID
+      LEFT JOIN (SELECT i.PRDRowID, SUM(i.QtyUM1) AS QtyOrd FROM PM_tblOrderItem i WHERE i.PRDRowID <> '' GROUP BY i.PRDRowID) o
+             ON o.PRDRowID = d.RowID
+     WHERE d.MRowID IN (SELECT s.MRowID FROM CZ_tblSelectedList s WHERE s.SessionID = SessionID)
+       AND d.QtyUM1 - IFNULL(o.QtyOrd, 0) > 0;
+    IF IFNULL(IsLoad, 0) THEN
+        DELETE t FROM PM_tmpOrderItem t WHERE t.SessionID = SessionID;
+        INSERT INTO PM_tmpOrderItem (SessionID, RowID, MRowID, SOMRowID, MPMRowID, PRMRowID, SODRowID, PRDRowID, DevDate, StoreID, ItemID, ColorID,
+               SizeID, AbcID, UMID, QtyUM, QtyUM1, CostUM, OrglAmt, BaseAmt, OrglAmtBefVat, BaseAmtBefVat, VatID, MarginPer, Remark1, Remark2, iRow)
+        SELECT SessionID, PM_fnNewID(), '', d.SOMRowID, d.MPMRowID, d.MRowID, d.SODRowID, d.RowID, d.DevDate, d.StoreID, d.ItemID, d.ColorID,
+               d.SizeID, d.AbcID, g.UMID, g.QtyBal, g.QtyBal, d.CostUM1, g.QtyBal * d.CostUM1, g.QtyBal * d.CostUM1, g.QtyBal * d.CostUM1,
+               g.QtyBal * d.CostUM1, IFNULL(c.VatID1, ''), d.MarginPer, d.Remark1, d.Remark2, d.iRow
+          FROM PM_tmpGet g JOIN PM_tblRequestItem d ON d.RowID = g.PRDRowID LEFT JOIN CL_tblItemList c ON c.ItemID = d.ItemID
+         WHERE g.PRDRowID IN (SELECT l.dRowID FROM CZ_tblItemList l WHERE l.SessionID = SessionID);
+        CALL PM_spOrderItem_Load('', SessionID, TRUE);
+        DELETE t FROM PM_tmpOrderItem t WHERE t.SessionID = SessionID;
+    ELSE
+        SELECT g.* FROM PM_tmpGet g ORDER BY g.RequestDate, g.PRID, g.PRDRowID;
+    END IF;
+    DROP TEMPORARY TABLE PM_tmpGet;
+END //
+
+DELIMITER ;
