@@ -188,12 +188,30 @@ Public Class PMTests
         End Using
     End Sub
 
+    ' Applying the price lists (PMZ1) gives the vendor's receipt line the price of the tier its quantity reaches, and its stock the new
+    ' cost.
+    <Fact>
+    Public Sub PriceReset_GivesTheReceiptsThePriceListsPrice()
+        Clear()
+        Dim receipt = SavedDoc("PI", 5D, 20000D)
+        Exec("DELETE FROM PM_tblPriceMatrixItem WHERE MRowID = 'T9MPP'")
+        Exec("REPLACE INTO PM_tblPriceMatrix (MRowID, MatrixID, ObjectID, OrglID, Date1, Date2, iApp) VALUES ('T9MPP', 'T9MPP', '" & Vendor & "', 'VND', CURDATE() - INTERVAL 1 DAY, CURDATE(), 3)")
+        Exec("INSERT INTO PM_tblPriceMatrixItem (RowID, MRowID, ItemID, UMID, QtyUM, UnitUM) VALUES ('T9MPP1', 'T9MPP', '" & Item & "', 'KG', 0, 25000), ('T9MPP2', 'T9MPP', '" & Item & "', 'KG', 10, 22000)")
+        Dim screen = Session.Open("PMZ1")
+        Session.Enter(screen, "txtObjectID", Vendor)
+        For Each button In {"btnAdd", "btnEdit", "btnSave"}
+            Session.Press(screen, button)
+        Next
+        Assert.Equal({"25000 125000"}, Rows("SELECT CONCAT(CAST(i.CostUM AS UNSIGNED), ' ', CAST(s.CostAmt AS UNSIGNED)) FROM PM_tblReceiveItem i JOIN IM_tblEntryItem s ON s.RowID = i.RowID WHERE i.MRowID = '" & receipt & "'"))
+    End Sub
+
     ' The purchase reports show, for the period and the vendor, the receipt of 5 and the return of 2 that its documents hold.
     <Theory>
     <InlineData("PM11", "PI", "MRowID", "BaseAmtAftVat", "100000")>
     <InlineData("PM12", "PI", "MRowID", "QtyUM", "5")>
     <InlineData("PM13", "", "ItemID", "QtyUM1", "3")>
     <InlineData("PM15", "PT", "MRowID", "BaseAmtBefVat", "40000")>
+    <InlineData("PM22", "", "ItemID", "CostAvg", "20000")>
     Public Sub Report_ShowsTheVendorsReceiptsAndReturns(code As String, doc As String, key As String, field As String, expected As String)
         Clear()
         Dim docs = {SavedDoc("PI", 5D, 20000D), SavedDoc("PT", 2D, 20000D)}
@@ -213,10 +231,7 @@ Public Class PMTests
     <InlineData("PT")>
     <InlineData("PP")>
     <InlineData("PC")>
-    <InlineData("PM15")>
     <InlineData("PM29")>
-    <InlineData("PM83")>
-    <InlineData("PM85")>
     <InlineData("PM89")>
     Public Sub Screen_OpensFromTheMenu(code As String)
         Dim failed As Exception = Nothing

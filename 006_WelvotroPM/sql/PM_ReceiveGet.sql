@@ -122,3 +122,95 @@ BEGIN
 END //
 
 DELIMITER ;
+
+-- What an order takes from its parent orders (PM_frmOrderGPO: the lines of the parent orders picked, less what other orders took)
+-- and an order or a request from the sales orders (PM_frmOrderGSO, PM_frmRequestGSO: the lines of the sales orders picked, less
+-- what orders, or requests, took of them), as PM_spOrderItem_GPR does.
+DELIMITER //
+
+CREATE PROCEDURE PM_spOrderItem_GPO(IN SessionID VARCHAR(20), IN IsLoad BOOLEAN)
+BEGIN
+    DROP TEMPORARY TABLE IF EXISTS PM_tmpGet;
+    CREATE TEMPORARY TABLE PM_tmpGet AS
+    SELECT d.RowID AS PODRowID, d.MRowID AS POMRowID, o.OrderID AS POID, o.OrderDate, d.DevDate, d.ItemID, IFNULL(c.ItemName1, '') AS ItemName1,
+           d.ColorID, d.SizeID, d.UMID, d.QtyUM, IFNULL(k.QtyOrd, 0) AS QtyOrd, d.QtyUM - IFNULL(k.QtyOrd, 0) AS QtyBal, d.CostUM, d.BaseAmt,
+           d.VatID, d.StoreID, d.Remark1
+      FROM PM_tblOrderItem d JOIN PM_tblOrder o ON o.MRowID = d.MRowID
+      LEFT JOIN CL_tblItemList c ON c.ItemID = d.ItemID
+      LEFT JOIN (SELECT i.PODRowID, SUM(i.QtyUM) AS QtyOrd FROM PM_tblOrderItem i WHERE i.PODRowID <> '' GROUP BY i.PODRowID) k ON k.PODRowID = d.RowID
+     WHERE d.MRowID IN (SELECT s.MRowID FROM CZ_tblSelectedList s WHERE s.SessionID = SessionID) AND d.QtyUM - IFNULL(k.QtyOrd, 0) > 0;
+    IF IFNULL(IsLoad, 0) THEN
+        DELETE t FROM PM_tmpOrderItem t WHERE t.SessionID = SessionID;
+        INSERT INTO PM_tmpOrderItem (SessionID, RowID, MRowID, SOMRowID, MPMRowID, PRMRowID, POMRowID, SODRowID, PRDRowID, PODRowID, DevDate, StoreID,
+               ItemID, ColorID, SizeID, AbcID, UMID, QtyUM, QtyUM1, QtyUM2, QtyUM3, CostUM, OrglAmt, BaseAmt, PercentDis, OrglAmtDis, BaseAmtDis,
+               OrglAmtBefVat, BaseAmtBefVat, VatID, OrglAmtVat, BaseAmtVat, MarginPer, Remark1, Remark2, ProjID, iRow)
+        SELECT SessionID, PM_fnNewID(), '', d.SOMRowID, d.MPMRowID, d.PRMRowID, d.MRowID, d.SODRowID, d.PRDRowID, d.RowID, d.DevDate, d.StoreID,
+               d.ItemID, d.ColorID, d.SizeID, d.AbcID, d.UMID, g.QtyBal, d.QtyUM1 * g.QtyBal / d.QtyUM, d.QtyUM2 * g.QtyBal / d.QtyUM,
+               d.QtyUM3 * g.QtyBal / d.QtyUM, d.CostUM, d.OrglAmt * g.QtyBal / d.QtyUM, d.BaseAmt * g.QtyBal / d.QtyUM, d.PercentDis,
+               d.OrglAmtDis * g.QtyBal / d.QtyUM, d.BaseAmtDis * g.QtyBal / d.QtyUM, d.OrglAmtBefVat * g.QtyBal / d.QtyUM,
+               d.BaseAmtBefVat * g.QtyBal / d.QtyUM, d.VatID, d.OrglAmtVat * g.QtyBal / d.QtyUM, d.BaseAmtVat * g.QtyBal / d.QtyUM, d.MarginPer,
+               d.Remark1, d.Remark2, d.ProjID, d.iRow
+          FROM PM_tmpGet g JOIN PM_tblOrderItem d ON d.RowID = g.PODRowID
+         WHERE g.PODRowID IN (SELECT l.dRowID FROM CZ_tblItemList l WHERE l.SessionID = SessionID);
+        CALL PM_spOrderItem_Load('', SessionID, TRUE);
+        DELETE t FROM PM_tmpOrderItem t WHERE t.SessionID = SessionID;
+    ELSE
+        SELECT g.* FROM PM_tmpGet g ORDER BY g.OrderDate, g.POID, g.PODRowID;
+    END IF;
+    DROP TEMPORARY TABLE PM_tmpGet;
+END //
+
+-- PM_tmpGet: the lines of the sales orders picked under SessionID (quantities in the item's stock unit) with what the purchase
+-- orders (IsPR 0) or requests (IsPR 1) took of them.
+CREATE PROCEDURE PM_spGet_SO(IN SessionID VARCHAR(20), IN IsPR BOOLEAN)
+BEGIN
+    DROP TEMPORARY TABLE IF EXISTS PM_tmpGet;
+    CREATE TEMPORARY TABLE PM_tmpGet AS
+    SELECT d.RowID AS SODRowID, d.MRowID AS SOMRowID, o.OrderID AS SOID, o.OrderDate, d.DevDate, d.StoreID, d.ItemID,
+           IFNULL(c.ItemName1, '') AS ItemName1, d.ColorID, d.SizeID, d.AbcID, IFNULL(c.UMID1, '') AS UMID, d.QtyUM1,
+           IFNULL(k.QtyOrd, 0) AS QtyOrd, d.QtyUM1 - IFNULL(k.QtyOrd, 0) AS QtyBal, IFNULL(c.VatID1, '') AS VatID, d.Remark1
+      FROM SM_tblOrderItem d JOIN SM_tblOrder o ON o.MRowID = d.MRowID
+      LEFT JOIN CL_tblItemList c ON c.ItemID = d.ItemID
+      LEFT JOIN (SELECT i.SODRowID, SUM(i.QtyUM1) AS QtyOrd FROM PM_tblOrderItem i WHERE NOT IsPR AND i.SODRowID <> '' GROUP BY i.SODRowID
+                 UNION ALL
+                 SELECT r.SODRowID, SUM(r.QtyUM1) FROM PM_tblRequestItem r WHERE IsPR AND r.SODRowID <> '' GROUP BY r.SODRowID) k ON k.SODRowID = d.RowID
+     WHERE d.MRowID IN (SELECT s.MRowID FROM CZ_tblSelectedList s WHERE s.SessionID = SessionID) AND d.QtyUM1 - IFNULL(k.QtyOrd, 0) > 0;
+END //
+
+CREATE PROCEDURE PM_spOrderItem_GSO(IN SessionID VARCHAR(20), IN IsLoad BOOLEAN)
+BEGIN
+    CALL PM_spGet_SO(SessionID, FALSE);
+    IF IFNULL(IsLoad, 0) THEN
+        DELETE t FROM PM_tmpOrderItem t WHERE t.SessionID = SessionID;
+        INSERT INTO PM_tmpOrderItem (SessionID, RowID, MRowID, SOMRowID, SODRowID, DevDate, StoreID, ItemID, ColorID, SizeID, AbcID, UMID, QtyUM,
+               QtyUM1, VatID, Remark1, iRow)
+        SELECT SessionID, PM_fnNewID(), '', g.SOMRowID, g.SODRowID, g.DevDate, g.StoreID, g.ItemID, g.ColorID, g.SizeID, g.AbcID, g.UMID, g.QtyBal,
+               g.QtyBal, g.VatID, g.Remark1, 0
+          FROM PM_tmpGet g WHERE g.SODRowID IN (SELECT l.SODRowID FROM CZ_tblItemList l WHERE l.SessionID = SessionID);
+        CALL PM_spOrderItem_Load('', SessionID, TRUE);
+        DELETE t FROM PM_tmpOrderItem t WHERE t.SessionID = SessionID;
+    ELSE
+        SELECT g.* FROM PM_tmpGet g ORDER BY g.OrderDate, g.SOID, g.SODRowID;
+    END IF;
+    DROP TEMPORARY TABLE PM_tmpGet;
+END //
+
+CREATE PROCEDURE PM_spRequestItem_GSO(IN SessionID VARCHAR(20), IN IsLoad BOOLEAN)
+BEGIN
+    CALL PM_spGet_SO(SessionID, TRUE);
+    IF IFNULL(IsLoad, 0) THEN
+        DELETE t FROM PM_tmpRequestItem t WHERE t.SessionID = SessionID;
+        INSERT INTO PM_tmpRequestItem (SessionID, RowID, MRowID, SOMRowID, SODRowID, DevDate, StoreID, ItemID, ColorID, SizeID, AbcID, QtyUM1,
+               Remark1, iRow)
+        SELECT SessionID, PM_fnNewID(), '', g.SOMRowID, g.SODRowID, g.DevDate, g.StoreID, g.ItemID, g.ColorID, g.SizeID, g.AbcID, g.QtyBal,
+               g.Remark1, 0
+          FROM PM_tmpGet g WHERE g.SODRowID IN (SELECT l.SODRowID FROM CZ_tblItemList l WHERE l.SessionID = SessionID);
+        CALL PM_spRequestItem_Load('', SessionID, TRUE);
+        DELETE t FROM PM_tmpRequestItem t WHERE t.SessionID = SessionID;
+    ELSE
+        SELECT g.* FROM PM_tmpGet g ORDER BY g.OrderDate, g.SOID, g.SODRowID;
+    END IF;
+    DROP TEMPORARY TABLE PM_tmpGet;
+END //
+
+DELIMITER ;

@@ -1,5 +1,5 @@
 -- Purchase reports on the receipts (PI) and returns (PT): PM11 PM_rptJournal, PM12 PM_rptItemDetail, PM13 PM_rptItemSum, PM15
--- PM_rptReturn. Each takes the lines of the period through PM_spReport_Lines, fills z<OutputName>_PM_tmp<report>1 (print) and 2
+-- PM_rptReturn, PM21 PM_rptPriceNearest, PM22 PM_rptPriceAvg. Each takes the lines of the period through PM_spReport_Lines, fills z<OutputName>_PM_tmp<report>1 (print) and 2
 -- (pivot) and returns its rows for the grid when IsReturn. A filter ('' or '%': all; '<Listed>': the codes picked under SessionID in
 -- CZ_tblPrintListed for its list; else that code) is tested by PM_fnPick.
 
@@ -123,6 +123,42 @@ BEGIN
     DROP TEMPORARY TABLE IF EXISTS PM_tmpOut;
     CREATE TEMPORARY TABLE PM_tmpOut AS SELECT l.* FROM PM_tmpLine l ORDER BY l.DocumentDate, l.DocumentID, l.RowID;
     CALL PM_spReport_Output(OutputName, 'PM_tmpReturn', IsReturn);
+END //
+
+-- Bảng giá mua bình quân: each item's quantity received in the period (in unit 1), its amount before VAT and its average, lowest and
+-- highest cost a unit 1.
+CREATE PROCEDURE PM_rptPriceAvg(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN ObjectID VARCHAR(250), IN ItemGrpID VARCHAR(250),
+    IN ItemID VARCHAR(250), IN ColorID VARCHAR(250), IN SizeID VARCHAR(250), IN iData TINYINT, IN iObject TINYINT, IN IsBranch BOOLEAN,
+    IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
+BEGIN
+    CALL PM_spReport_Lines(SessionID, 'PI', Date1, Date2, '', ObjectID, '', ItemGrpID, ItemID, ColorID, SizeID, iData, iObject, IsBranch, '');
+    DROP TEMPORARY TABLE IF EXISTS PM_tmpOut;
+    CREATE TEMPORARY TABLE PM_tmpOut AS
+    SELECT l.ItemID, l.ItemName1, l.ItemGrpID, l.ColorID, l.SizeID, l.UMID1, l.UM1Name, SUM(l.QtyUM1) AS QtyUM1,
+           SUM(l.BaseAmtBefVat) AS BaseAmtBefVat, IF(SUM(l.QtyUM1) = 0, 0, SUM(l.BaseAmtBefVat) / SUM(l.QtyUM1)) AS CostAvg,
+           MIN(IF(l.QtyUM1 = 0, 0, l.BaseAmtBefVat / l.QtyUM1)) AS CostMin, MAX(IF(l.QtyUM1 = 0, 0, l.BaseAmtBefVat / l.QtyUM1)) AS CostMax
+      FROM PM_tmpLine l
+     GROUP BY l.ItemID, l.ItemName1, l.ItemGrpID, l.ColorID, l.SizeID, l.UMID1, l.UM1Name
+     ORDER BY l.ItemID, l.ColorID, l.SizeID;
+    CALL PM_spReport_Output(OutputName, 'PM_tmpPriceAvg', IsReturn);
+END //
+
+-- Bảng giá mua gần nhất: each item's last receipt line of the period (latest date, then number) with its vendor and cost.
+CREATE PROCEDURE PM_rptPriceNearest(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN ObjectID VARCHAR(250), IN ItemGrpID VARCHAR(250),
+    IN ItemID VARCHAR(250), IN ColorID VARCHAR(250), IN SizeID VARCHAR(250), IN iData TINYINT, IN iObject TINYINT, IN IsBranch BOOLEAN,
+    IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
+BEGIN
+    CALL PM_spReport_Lines(SessionID, 'PI', Date1, Date2, '', ObjectID, '', ItemGrpID, ItemID, ColorID, SizeID, iData, iObject, IsBranch, '');
+    DROP TEMPORARY TABLE IF EXISTS PM_tmpOut;
+    CREATE TEMPORARY TABLE PM_tmpOut AS
+    SELECT q.TransID, q.MRowID, q.DocumentID, q.DocumentDate, q.ObjectID, q.ObjectName1, q.ItemID, q.ItemName1, q.ItemGrpID, q.ColorID,
+           q.SizeID, q.UMID, q.UMName, q.QtyUM, q.CostUM, q.OrglID, q.UMID1, q.UM1Name, q.QtyUM1,
+           IF(q.QtyUM1 = 0, 0, q.BaseAmtBefVat / q.QtyUM1) AS Cost1, q.BaseAmtBefVat
+      FROM (SELECT l.*, ROW_NUMBER() OVER (PARTITION BY l.ItemID, l.ColorID, l.SizeID ORDER BY l.DocumentDate DESC, l.DocumentID DESC, l.RowID DESC) AS n
+              FROM PM_tmpLine l) q
+     WHERE q.n = 1
+     ORDER BY q.ItemID, q.ColorID, q.SizeID;
+    CALL PM_spReport_Output(OutputName, 'PM_tmpPriceNearest', IsReturn);
 END //
 
 DELIMITER ;

@@ -1,0 +1,117 @@
+-- Lines that PM's entry screens take over whole: another document's lines (the "inherit" tool, *_IHR: the document numbered or keyed
+-- EntryID in this data set, DataID) as new lines, and the lines of an Excel sheet that AP_ImportExcel saved as
+-- z<OutputName>_<the screen's staging table> (*_Imp), with the item's names and units.
+
+DELIMITER //
+
+CREATE PROCEDURE PM_spReceiveItem_IHR(IN DataID VARCHAR(20), IN EntryID VARCHAR(50), IN TransID2 VARCHAR(10))
+BEGIN
+    DECLARE vKey VARCHAR(20) DEFAULT CONCAT('H', RIGHT(PM_fnNewID(), 19));
+    DROP TEMPORARY TABLE IF EXISTS PM_tmpCopy;
+    CREATE TEMPORARY TABLE PM_tmpCopy AS
+    SELECT i.* FROM PM_tblReceiveItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID
+     WHERE (e.DocumentID = EntryID OR e.MRowID = EntryID) AND e.TransID IN ('PI', 'PT');
+    UPDATE PM_tmpCopy c SET c.RowID = PM_fnNewID(), c.MRowID = '';
+    INSERT INTO PM_tmpReceiveItem SELECT vKey, c.*, 0 FROM PM_tmpCopy c;
+    CALL PM_spReceiveItem_Load('', TransID2, vKey, TRUE);
+    DELETE t FROM PM_tmpReceiveItem t WHERE t.SessionID = vKey;
+    DROP TEMPORARY TABLE PM_tmpCopy;
+END //
+
+CREATE PROCEDURE PM_spOrderItem_IHR(IN DataID VARCHAR(20), IN EntryID VARCHAR(50))
+BEGIN
+    DECLARE vKey VARCHAR(20) DEFAULT CONCAT('H', RIGHT(PM_fnNewID(), 19));
+    DROP TEMPORARY TABLE IF EXISTS PM_tmpCopy;
+    CREATE TEMPORARY TABLE PM_tmpCopy AS
+    SELECT i.* FROM PM_tblOrderItem i JOIN PM_tblOrder o ON o.MRowID = i.MRowID WHERE o.OrderID = EntryID OR o.MRowID = EntryID;
+    UPDATE PM_tmpCopy c SET c.RowID = PM_fnNewID(), c.MRowID = '';
+    INSERT INTO PM_tmpOrderItem SELECT vKey, c.*, 0 FROM PM_tmpCopy c;
+    CALL PM_spOrderItem_Load('', vKey, TRUE);
+    DELETE t FROM PM_tmpOrderItem t WHERE t.SessionID = vKey;
+    DROP TEMPORARY TABLE PM_tmpCopy;
+END //
+
+CREATE PROCEDURE PM_spRequestItem_IHR(IN DataID VARCHAR(20), IN EntryID VARCHAR(50))
+BEGIN
+    DECLARE vKey VARCHAR(20) DEFAULT CONCAT('H', RIGHT(PM_fnNewID(), 19));
+    INSERT INTO PM_tmpRequestItem (SessionID, RowID, MRowID, SOMRowID, MPMRowID, IPMRowID, SODRowID, DevDate, StoreID, ItemID, ColorID, SizeID,
+           AbcID, MarginPer, QtyUM1, QtyUM2, QtyUM3, CostUM1, CostAmt, Remark1, Remark2, SignalID, iRow)
+    SELECT vKey, PM_fnNewID(), '', i.SOMRowID, i.MPMRowID, i.IPMRowID, i.SODRowID, i.DevDate, i.StoreID, i.ItemID, i.ColorID, i.SizeID,
+           i.AbcID, i.MarginPer, i.QtyUM1, i.QtyUM2, i.QtyUM3, i.CostUM1, i.CostAmt, i.Remark1, i.Remark2, i.SignalID, i.iRow
+      FROM PM_tblRequestItem i JOIN PM_tblRequest q ON q.MRowID = i.MRowID WHERE q.RequestID = EntryID OR q.MRowID = EntryID;
+    CALL PM_spRequestItem_Load('', vKey, TRUE);
+    DELETE t FROM PM_tmpRequestItem t WHERE t.SessionID = vKey;
+END //
+
+CREATE PROCEDURE PM_spPriceMatrixItem_IHR(IN DataID VARCHAR(20), IN EntryID VARCHAR(50))
+BEGIN
+    DECLARE vKey VARCHAR(20) DEFAULT CONCAT('H', RIGHT(PM_fnNewID(), 19));
+    INSERT INTO PM_tmpPriceMatrixItem (SessionID, RowID, ItemID, ColorID, SizeID, UMID, QtyUM, UnitUM)
+    SELECT vKey, PM_fnNewID(), i.ItemID, i.ColorID, i.SizeID, i.UMID, i.QtyUM, i.UnitUM
+      FROM PM_tblPriceMatrixItem i JOIN PM_tblPriceMatrix m ON m.MRowID = i.MRowID WHERE m.MatrixID = EntryID OR m.MRowID = EntryID;
+    CALL PM_spPriceMatrixItem_Load(vKey, TRUE);
+    DELETE t FROM PM_tmpPriceMatrixItem t WHERE t.SessionID = vKey;
+END //
+
+-- The sheet z<OutputName>_<Name> with each line's item name and units (a new line: no RowID).
+CREATE PROCEDURE PM_spItem_Imp(IN OutputName VARCHAR(100), IN Name VARCHAR(50))
+BEGIN
+    SET @PM_sql = CONCAT('SELECT s.*, IFNULL(c.ItemName1, '''') AS ItemName1, IFNULL(c.ItemName1, '''') AS CellHint, IFNULL(c.iItem, 0) AS iItem, ',
+        'IFNULL(c.UMID1, '''') AS UMID1, IFNULL(c.UMID2, '''') AS UMID2, IFNULL(c.UMID3, '''') AS UMID3, IFNULL(c.Factor, 1) AS Factor, ',
+        'IFNULL(c.Factor1, 1) AS Factor1, IFNULL(c.Factor3, 1) AS Factor3 FROM `', REPLACE(CONCAT('z', IFNULL(OutputName, ''), '_', Name), '`', '``'),
+        '` s LEFT JOIN CL_tblItemList c ON c.ItemID = s.ItemID');
+    PREPARE PM_stmt FROM @PM_sql;
+    EXECUTE PM_stmt;
+    DEALLOCATE PREPARE PM_stmt;
+END //
+
+CREATE PROCEDURE PM_spReceiveItem_Imp(IN OutputName VARCHAR(100))
+BEGIN
+    CALL PM_spItem_Imp(OutputName, 'PM_tmpReceiveItem');
+END //
+
+CREATE PROCEDURE PM_spOrderItem_Imp(IN OutputName VARCHAR(100))
+BEGIN
+    CALL PM_spItem_Imp(OutputName, 'PM_tmpOrderItem');
+END //
+
+CREATE PROCEDURE PM_spRequestItem_Imp(IN OutputName VARCHAR(100))
+BEGIN
+    CALL PM_spItem_Imp(OutputName, 'PM_tmpRequestItem');
+END //
+
+CREATE PROCEDURE PM_spPriceMatrixItem_Imp(IN OutputName VARCHAR(100))
+BEGIN
+    CALL PM_spItem_Imp(OutputName, 'PM_tmpPriceMatrixItem');
+END //
+
+DELIMITER ;
+
+-- The order's tools (PM_frmOrderTools): each line's tool (ToolsID), as the request's.
+DELIMITER //
+
+CREATE PROCEDURE PM_spOrderTools_Load(IN MRowID VARCHAR(20))
+BEGIN
+    SELECT i.RowID, i.ItemID, c.ItemName1, i.ColorID, i.SizeID, i.UMID, i.QtyUM, c.UMID1, i.QtyUM1, i.ToolsID
+      FROM PM_tblOrderItem i LEFT JOIN CL_tblItemList c ON c.ItemID = i.ItemID
+     WHERE i.MRowID = MRowID
+     ORDER BY i.iRow;
+END //
+
+CREATE PROCEDURE PM_spOrderTools_Save(IN RowID VARCHAR(20), IN ToolsID VARCHAR(25))
+BEGIN
+    UPDATE PM_tblOrderItem i SET i.ToolsID = IFNULL(ToolsID, '') WHERE i.RowID = RowID;
+END //
+
+-- What an order takes over from the request (PRID) or price comparison (PCID, its requests) it is made from.
+CREATE PROCEDURE PM_spOrder_Info(IN PRID VARCHAR(50), IN PCID VARCHAR(50))
+BEGIN
+    SELECT q.BranchID, q.IsOSS, q.DevReceiver, q.DevMobile
+      FROM PM_tblRequest q
+     WHERE q.RequestID = PRID
+        OR q.MRowID IN (SELECT r.MRowID FROM PM_tblCompare p JOIN PM_tblCompareItem d ON d.MRowID = p.MRowID
+                          JOIN PM_tblRequestItem r ON r.RowID = d.PRDRowID WHERE p.EntryID = PCID)
+     LIMIT 1;
+END //
+
+DELIMITER ;
