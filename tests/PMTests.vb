@@ -212,6 +212,7 @@ Public Class PMTests
     <InlineData("PM13", "", "ItemID", "QtyUM1", "3")>
     <InlineData("PM15", "PT", "MRowID", "BaseAmtBefVat", "40000")>
     <InlineData("PM22", "", "ItemID", "CostAvg", "20000")>
+    <InlineData("PM29", "", "ItemID", "BaseCost1BefVat", "20000")>
     Public Sub Report_ShowsTheVendorsReceiptsAndReturns(code As String, doc As String, key As String, field As String, expected As String)
         Clear()
         Dim docs = {SavedDoc("PI", 5D, 20000D), SavedDoc("PT", 2D, 20000D)}
@@ -231,7 +232,6 @@ Public Class PMTests
     <InlineData("PT")>
     <InlineData("PP")>
     <InlineData("PC")>
-    <InlineData("PM29")>
     <InlineData("PM89")>
     Public Sub Screen_OpensFromTheMenu(code As String)
         Dim failed As Exception = Nothing
