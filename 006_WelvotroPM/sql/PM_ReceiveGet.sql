@@ -214,3 +214,80 @@ BEGIN
 END //
 
 DELIMITER ;
+
+-- The allocation of an amount (PM_frmReceivePA, SysID PA): over the lines of the receipts picked under SessionID, by quantity in unit 1
+-- (iAllo 1), unit 2 (2), unit 3 as weight (3) or value before VAT (4), rounded to iDec decimals (the remainder on the largest share);
+-- returned as new lines of no quantity carrying their share as amount and VatID, each pointing at its receipt line.
+DELIMITER //
+
+CREATE PROCEDURE PM_spReceiveItem_GPA(IN SessionID VARCHAR(20), IN Amount DECIMAL(18,4), IN VatID VARCHAR(50), IN iAllo TINYINT, IN iDec TINYINT)
+BEGIN
+    DECLARE vTotal DECIMAL(18,4);
+    DECLARE vRest DECIMAL(18,4);
+    DROP TEMPORARY TABLE IF EXISTS PM_tmpGet;
+    CREATE TEMPORARY TABLE PM_tmpGet AS
+    SELECT d.*, CASE IFNULL(iAllo, 1) WHEN 2 THEN d.QtyUM2 WHEN 3 THEN d.QtyUM3 WHEN 4 THEN d.BaseAmtBefVat ELSE d.QtyUM1 END AS Weight,
+           CAST(0 AS DECIMAL(18,4)) AS Share
+      FROM PM_tblReceiveItem d JOIN GA_tblEntry e ON e.MRowID = d.MRowID
+     WHERE e.TransID = 'PI' AND d.MRowID IN (SELECT s.MRowID FROM CZ_tblSelectedList s WHERE s.SessionID = SessionID);
+    SELECT SUM(g.Weight) INTO vTotal FROM PM_tmpGet g;
+    UPDATE PM_tmpGet g SET g.Share = IF(IFNULL(vTotal, 0) = 0, 0, ROUND(IFNULL(Amount, 0) * g.Weight / vTotal, IFNULL(iDec, 0)));
+    SELECT IFNULL(Amount, 0) - IFNULL(SUM(g.Share), 0) INTO vRest FROM PM_tmpGet g;
+    UPDATE PM_tmpGet g SET g.Share = g.Share + vRest ORDER BY g.Weight DESC LIMIT 1;
+    DELETE t FROM PM_tmpReceiveItem t WHERE t.SessionID = SessionID;
+    INSERT INTO PM_tmpReceiveItem (SessionID, RowID, MRowID, POMRowID, PIMRowID, PODRowID, ItemID, ColorID, SizeID, AbcID, LotID, UMID, OrglAmt,
+           OrglAmtBefVat, VatID, StoreID, LocalID, IvmAcctID, Remark1, iRow)
+    SELECT SessionID, PM_fnNewID(), '', g.POMRowID, g.MRowID, g.RowID, g.ItemID, g.ColorID, g.SizeID, g.AbcID, g.LotID, g.UMID, g.Share, g.Share,
+           IFNULL(VatID, ''), g.StoreID, g.LocalID, g.IvmAcctID, g.Remark1, g.iRow
+      FROM PM_tmpGet g WHERE g.Share <> 0;
+    CALL PM_spReceiveItem_Load('', 'PI', SessionID, TRUE);
+    DELETE t FROM PM_tmpReceiveItem t WHERE t.SessionID = SessionID;
+    DROP TEMPORARY TABLE PM_tmpGet;
+END //
+
+DELIMITER ;
+
+-- What a receipt takes from the stock requirements to receive (IR, PM_frmReceiveGIR) and a return from those to issue (IS,
+-- PM_frmReturnGIS): the lines of the requirements picked under SessionID (quantities in the item's stock unit) less what receipts
+-- (returns) took of them (IRSRowID: the requirement line); IsLoad takes the lines ticked as new lines.
+DELIMITER //
+
+CREATE PROCEDURE PM_spGet_IRS(IN SessionID VARCHAR(20), IN TransID VARCHAR(10), IN IsLoad BOOLEAN)
+BEGIN
+    DROP TEMPORARY TABLE IF EXISTS PM_tmpGet;
+    CREATE TEMPORARY TABLE PM_tmpGet AS
+    SELECT d.RowID AS PODRowID, d.MRowID AS IRSMRowID, e.DocumentID AS IRID, e.DocumentID AS ISID, e.DocumentDate AS IRDate, d.POMRowID, d.SOMRowID, d.MPMRowID,
+           d.ItemID, IFNULL(c.ItemName1, '') AS ItemName1, d.ColorID, d.SizeID, d.AbcID, d.LotID, IFNULL(c.UMID1, '') AS UMID, d.QtyUM1,
+           IFNULL(k.QtyRec, 0) AS QtyRec, d.QtyUM1 - IFNULL(k.QtyRec, 0) AS QtyBal, d.StoreID, d.LocalID, IFNULL(c.IvmAcctID, '') AS IvmAcctID,
+           IFNULL(c.VatID1, '') AS VatID, d.Remark1, d.iRow
+      FROM IM_tblRequireItem d JOIN GA_tblEntry e ON e.MRowID = d.MRowID
+      LEFT JOIN CL_tblItemList c ON c.ItemID = d.ItemID
+      LEFT JOIN (SELECT i.IRSRowID, SUM(i.QtyUM1) AS QtyRec FROM PM_tblReceiveItem i JOIN GA_tblEntry t ON t.MRowID = i.MRowID
+                  WHERE t.TransID = TransID AND i.IRSRowID <> '' GROUP BY i.IRSRowID) k ON k.IRSRowID = d.RowID
+     WHERE d.MRowID IN (SELECT s.MRowID FROM CZ_tblSelectedList s WHERE s.SessionID = SessionID) AND d.QtyUM1 - IFNULL(k.QtyRec, 0) > 0;
+    IF IFNULL(IsLoad, 0) THEN
+        DELETE t FROM PM_tmpReceiveItem t WHERE t.SessionID = SessionID;
+        INSERT INTO PM_tmpReceiveItem (SessionID, RowID, MRowID, SOMRowID, MPMRowID, POMRowID, IRSRowID, ItemID, ColorID, SizeID, AbcID, LotID,
+               UMID, QtyUM, QtyUM1, VatID, StoreID, LocalID, IvmAcctID, Remark1, iRow)
+        SELECT SessionID, PM_fnNewID(), '', g.SOMRowID, g.MPMRowID, g.POMRowID, g.PODRowID, g.ItemID, g.ColorID, g.SizeID, g.AbcID, g.LotID,
+               g.UMID, g.QtyBal, g.QtyBal, g.VatID, g.StoreID, g.LocalID, g.IvmAcctID, g.Remark1, g.iRow
+          FROM PM_tmpGet g WHERE g.PODRowID IN (SELECT l.dRowID FROM CZ_tblItemList l WHERE l.SessionID = SessionID);
+        CALL PM_spReceiveItem_Load('', TransID, SessionID, TRUE);
+        DELETE t FROM PM_tmpReceiveItem t WHERE t.SessionID = SessionID;
+    ELSE
+        SELECT g.* FROM PM_tmpGet g ORDER BY g.IRDate, g.IRID, g.iRow;
+    END IF;
+    DROP TEMPORARY TABLE PM_tmpGet;
+END //
+
+CREATE PROCEDURE PM_spReceiveItem_GIR(IN SessionID VARCHAR(20), IN IsLoad BOOLEAN)
+BEGIN
+    CALL PM_spGet_IRS(SessionID, 'PI', IsLoad);
+END //
+
+CREATE PROCEDURE PM_spReceiveItem_GIS(IN SessionID VARCHAR(20), IN IsLoad BOOLEAN)
+BEGIN
+    CALL PM_spGet_IRS(SessionID, 'PT', IsLoad);
+END //
+
+DELIMITER ;
