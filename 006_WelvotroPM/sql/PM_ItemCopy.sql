@@ -1,6 +1,7 @@
 -- Lines that PM's entry screens take over whole: another document's lines (the "inherit" tool, *_IHR: the document numbered or keyed
 -- EntryID in this data set, DataID) as new lines, and the lines of an Excel sheet that AP_ImportExcel saved as
--- z<OutputName>_<the screen's staging table> (*_Imp), with the item's names and units.
+-- z<OutputName>_<the screen's staging table> (*_Imp), with the item's names and units. Also the order's tools and request data, and
+-- the receipt's cash payment.
 
 DELIMITER //
 
@@ -112,6 +113,37 @@ BEGIN
         OR q.MRowID IN (SELECT r.MRowID FROM PM_tblCompare p JOIN PM_tblCompareItem d ON d.MRowID = p.MRowID
                           JOIN PM_tblRequestItem r ON r.RowID = d.PRDRowID WHERE p.EntryID = PCID)
      LIMIT 1;
+END //
+
+DELIMITER ;
+
+-- The receipt's cash payment (PM_frmReceiveCP): a cash voucher of TransCB (CP) dated CPDate, numbered CPID (or, with IsAutoID and none
+-- given, the next on FixedID), that pays BaseAmt of receipt PIMRowID's debt: the debt account of its vendor on the debit side and
+-- CashAcctID on the credit side. Returns MRowID, DocumentID, IsReturn.
+DELIMITER //
+
+CREATE PROCEDURE PM_spReceive_CP(IN TransCB VARCHAR(10), IN PIMRowID VARCHAR(20), IN CashAcctID VARCHAR(50), IN CPID VARCHAR(50), IN CPDate DATE,
+    IN BaseAmt DECIMAL(18,4), IN PRTypeID VARCHAR(50), IN PayerID VARCHAR(50), IN Payer VARCHAR(250), IN Memo1 VARCHAR(250), IN Memo2 VARCHAR(250),
+    IN CreatorID VARCHAR(20), IN FixedID VARCHAR(50), IN LenNo TINYINT, IN IsFront BOOLEAN, IN IsAutoID BOOLEAN)
+BEGIN
+    DECLARE vID VARCHAR(20) DEFAULT PM_fnNewID();
+    DECLARE vNo VARCHAR(100) DEFAULT IFNULL(CPID, '');
+    IF vNo = '' AND IFNULL(IsAutoID, 0) THEN
+        CALL AD_spTransCode_Get('GA_tblEntry', 'DocumentID', TransCB, FixedID, LenNo, IsFront, vNo);
+    END IF;
+    INSERT INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, EntryTime, Memo1, Memo2, ObjectID, BranchID, TransID, iData, OrglID, OrglRate,
+           PRTypeID, iApp, SysID, CreatorID)
+    SELECT vID, vNo, CPDate, NOW(), IFNULL(Memo1, ''), IFNULL(Memo2, ''), IFNULL(NULLIF(PayerID, ''), r.DebtObjID), e.BranchID, IFNULL(TransCB, 'CP'),
+           e.iData, 'VND', 1, IFNULL(PRTypeID, ''), 3, 'PI', IFNULL(CreatorID, '')
+      FROM GA_tblEntry e JOIN PM_tblReceive r ON r.MRowID = e.MRowID WHERE e.MRowID = PIMRowID;
+    INSERT INTO GA_tblEntryDetail (RowID, MRowID, SessionID, AccountID, Debit, Credit, OrglAmt, DebtObjID, DebtID, OrglID, OrglRate, Remark1)
+    SELECT PM_fnNewID(), vID, '', r.DebtAcctID, IFNULL(BaseAmt, 0), 0, IFNULL(BaseAmt, 0), r.DebtObjID, e.DocumentID, 'VND', 1, IFNULL(Memo1, '')
+      FROM GA_tblEntry e JOIN PM_tblReceive r ON r.MRowID = e.MRowID WHERE e.MRowID = PIMRowID
+    UNION ALL
+    SELECT PM_fnNewID(), vID, '', IFNULL(CashAcctID, ''), 0, IFNULL(BaseAmt, 0), IFNULL(BaseAmt, 0), '', '', 'VND', 1, IFNULL(Memo1, '')
+      FROM GA_tblEntry e WHERE e.MRowID = PIMRowID;
+    INSERT INTO GA_tblEntryDev (MRowID, SessionID, DevReceiver) SELECT vID, '', IFNULL(Payer, '') FROM GA_tblEntry e WHERE e.MRowID = vID;
+    SELECT vID AS MRowID, vNo AS DocumentID, EXISTS (SELECT 1 FROM GA_tblEntry e WHERE e.MRowID = vID) AS IsReturn;
 END //
 
 DELIMITER ;

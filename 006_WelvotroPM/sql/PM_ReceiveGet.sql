@@ -291,3 +291,43 @@ BEGIN
 END //
 
 DELIMITER ;
+
+-- What an order takes from the price comparisons (PM_frmOrderGPC): the lines of the comparisons picked under SessionID whose chosen
+-- vendor (iVendorGet: 0 to 3) is ObjectID, at that vendor's price, less what orders took of their request lines; IsLoad takes the
+-- lines ticked (CZ_tblItemList.dRowID: the request line) as new lines.
+DELIMITER //
+
+CREATE PROCEDURE PM_spOrderItem_GPC(IN SessionID VARCHAR(20), IN ObjectID VARCHAR(50), IN IsLoad BOOLEAN)
+BEGIN
+    DROP TEMPORARY TABLE IF EXISTS PM_tmpGet;
+    CREATE TEMPORARY TABLE PM_tmpGet AS
+    SELECT d.PRDRowID, d.MRowID AS PCMRowID, p.EntryID AS PCID, p.EntryDate, r.MRowID AS PRMRowID, r.ItemID, IFNULL(c.ItemName1, '') AS ItemName1,
+           r.ColorID, r.SizeID, r.AbcID, r.StoreID, r.DevDate, d.UMID, d.QtyUM, d.QtyUM1, IFNULL(k.QtyOrd, 0) AS QtyOrd,
+           d.QtyUM1 - IFNULL(k.QtyOrd, 0) AS QtyBal,
+           CASE d.iVendorGet WHEN 1 THEN d.Vendor1ID WHEN 2 THEN d.Vendor2ID WHEN 3 THEN d.Vendor3ID ELSE d.Vendor0ID END AS VendorID,
+           CASE d.iVendorGet WHEN 1 THEN d.Unit1Cost WHEN 2 THEN d.Unit2Cost WHEN 3 THEN d.Unit3Cost ELSE d.Unit0Cost END AS CostUM,
+           IFNULL(c.VatID1, '') AS VatID, d.Remark
+      FROM PM_tblCompareItem d JOIN PM_tblCompare p ON p.MRowID = d.MRowID
+      JOIN PM_tblRequestItem r ON r.RowID = d.PRDRowID
+      LEFT JOIN CL_tblItemList c ON c.ItemID = r.ItemID
+      LEFT JOIN (SELECT i.PRDRowID, SUM(i.QtyUM1) AS QtyOrd FROM PM_tblOrderItem i WHERE i.PRDRowID <> '' GROUP BY i.PRDRowID) k ON k.PRDRowID = d.PRDRowID
+     WHERE d.MRowID IN (SELECT s.MRowID FROM CZ_tblSelectedList s WHERE s.SessionID = SessionID)
+       AND CASE d.iVendorGet WHEN 1 THEN d.Vendor1ID WHEN 2 THEN d.Vendor2ID WHEN 3 THEN d.Vendor3ID ELSE d.Vendor0ID END = IFNULL(ObjectID, '')
+       AND d.QtyUM1 - IFNULL(k.QtyOrd, 0) > 0;
+    IF IFNULL(IsLoad, 0) THEN
+        DELETE t FROM PM_tmpOrderItem t WHERE t.SessionID = SessionID;
+        INSERT INTO PM_tmpOrderItem (SessionID, RowID, MRowID, PRMRowID, PCMRowID, PRDRowID, DevDate, StoreID, ItemID, ColorID, SizeID, AbcID, UMID,
+               QtyUM, QtyUM1, CostUM, OrglAmt, BaseAmt, OrglAmtBefVat, BaseAmtBefVat, VatID, Remark1, iRow)
+        SELECT SessionID, PM_fnNewID(), '', g.PRMRowID, g.PCMRowID, g.PRDRowID, g.DevDate, g.StoreID, g.ItemID, g.ColorID, g.SizeID, g.AbcID, g.UMID,
+               g.QtyUM * g.QtyBal / g.QtyUM1, g.QtyBal, g.CostUM, g.CostUM * g.QtyUM * g.QtyBal / g.QtyUM1, g.CostUM * g.QtyUM * g.QtyBal / g.QtyUM1,
+               g.CostUM * g.QtyUM * g.QtyBal / g.QtyUM1, g.CostUM * g.QtyUM * g.QtyBal / g.QtyUM1, g.VatID, g.Remark, 0
+          FROM PM_tmpGet g WHERE g.PRDRowID IN (SELECT l.dRowID FROM CZ_tblItemList l WHERE l.SessionID = SessionID);
+        CALL PM_spOrderItem_Load('', SessionID, TRUE);
+        DELETE t FROM PM_tmpOrderItem t WHERE t.SessionID = SessionID;
+    ELSE
+        SELECT g.* FROM PM_tmpGet g ORDER BY g.EntryDate, g.PCID, g.PRDRowID;
+    END IF;
+    DROP TEMPORARY TABLE PM_tmpGet;
+END //
+
+DELIMITER ;
