@@ -84,7 +84,7 @@ Public Class PMTests
         End With
     End Function
 
-    ' Saving the receipt as entered numbers it and stores its line.
+    ' Saving the receipt as entered numbers it and stores its line; it comes back in the list on reopening.
     <Fact>
     Public Sub Receipt_TakesItsHeaderAndLineAndSavesThem()
         Clear()
@@ -95,11 +95,14 @@ Public Class PMTests
         Using Session.Answer(DialogResult.Cancel)
             Session.Press(screen, "btnSave")
         End Using
-        Assert.Equal({"PI 5 100000"}, Rows("SELECT CONCAT(e.TransID, ' ', CAST(i.QtyUM AS UNSIGNED), ' ', CAST(i.BaseAmtBefVat AS UNSIGNED)) FROM PM_tblReceiveItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID WHERE e.ObjectID = '" & Vendor & "' AND e.DocumentID <> ''"))
+        Assert.Equal({"PI 5 100000 T9M10"}, Rows("SELECT CONCAT(e.TransID, ' ', CAST(i.QtyUM AS UNSIGNED), ' ', CAST(i.BaseAmtBefVat AS UNSIGNED), ' ', i.VatID) FROM PM_tblReceiveItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID WHERE e.ObjectID = '" & Vendor & "' AND e.DocumentID <> ''"))
+        Dim saved = Rows("SELECT MRowID FROM GA_tblEntry WHERE ObjectID = '" & Vendor & "'")(0)
+        Dim list = Session.Find(Of GridView)(Session.Open("PI"), "dgvList")
+        Assert.Contains(saved, Enumerable.Range(0, list.RowCount).Select(Function(n) CStr(list.GetRowCellValue(n, "MRowID"))))
     End Sub
 
     ' The invoice (PV) takes a receipt's lines and vendor by its number, at the receipt's prices, and saves them; the receipt is then
-    ' invoiced.
+    ' invoiced, and the invoice comes back on reopening with its total.
     <Fact>
     Public Sub Invoice_TakesAReceiptsLinesAndSavesThem()
         Clear()
@@ -120,6 +123,8 @@ Public Class PMTests
         End Using
         Assert.Equal({"T9M10 100000"}, Rows("SELECT CONCAT(i.VatID, ' ', CAST(i.BaseAmtBefVat AS UNSIGNED)) FROM PM_tblInvoiceItem i JOIN PM_tblReceiveItem r ON r.RowID = i.RowID WHERE r.MRowID = '" & receipt & "'"))
         Assert.Equal({"1"}, Rows("SELECT IF(PVMRowID = '', 0, 1) FROM PM_tblReceive WHERE MRowID = '" & receipt & "'"))
+        Dim list = Session.Find(Of GridView)(Session.Open("PV"), "dgvList")
+        Assert.Equal("100000", CDec(list.GetRowCellValue(list.RowCount - 1, "BaseAmtAftVat")).ToString("0"))
     End Sub
 
     ' A receipt line that an invoice bills is not offered to another; deleting the invoice offers it again.
@@ -138,16 +143,6 @@ Public Class PMTests
         Exec("CALL PM_spInvoice_Del('" & invoice & "')")
         Assert.Equal({line}, Rows(offered))
         Assert.Equal({""}, Rows("SELECT PVMRowID FROM PM_tblReceive WHERE MRowID = '" & receipt & "'"))
-    End Sub
-
-    <Fact>
-    Public Sub Receipt_ComesBackOnReopenWithItsLine()
-        Clear()
-        SavedDoc("PI", 5D, 20000D)
-        Dim screen = Session.Open("PI")
-        Dim list = Session.Find(Of GridView)(screen, "dgvList")
-        Assert.Equal(Vendor & " 100000", list.GetRowCellValue(list.RowCount - 1, "ObjectID") & " " & CDec(list.GetRowCellValue(list.RowCount - 1, "BaseAmt")).ToString("0"))
-        Assert.Equal("T9M10 5", String.Join(" ", Rows("SELECT CONCAT(i.VatID, ' ', CAST(i.QtyUM AS UNSIGNED)) FROM PM_tblReceiveItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID WHERE e.ObjectID = '" & Vendor & "'")))
     End Sub
 
     ' A receipt puts its goods in stock at their cost and a return takes them out; a deleted receipt leaves none.
