@@ -259,4 +259,135 @@ BEGIN
     CALL DM_spReport_Output(OutputName, '51Credit', IsReturn);
 END //
 
+-- Each staff member's documents with a balance at Date2 (a receivable's debit, a payable's credit, positive), split by due date as
+-- the aged debt does; StaffID '', '%' all, '<Listed>' the staff picked (CLOS).
+CREATE PROCEDURE DM_rptDebtStaff(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN AccountID VARCHAR(50), IN ObjGrpID VARCHAR(50),
+    IN ObjectID VARCHAR(50), IN StaffID VARCHAR(50), IN iAged INT, IN iData TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN,
+    IN ListID VARCHAR(20), IN OutputName VARCHAR(100))
+BEGIN
+    DECLARE vSign INT DEFAULT IF(IFNULL(ListID, '') LIKE '3%', -1, 1);
+    DECLARE vAged INT DEFAULT IF(IFNULL(iAged, 0) <= 0, 30, iAged);
+    CALL DM_spReport_Line(SessionID, Date2, AccountID, ObjGrpID, ObjectID, ListID, iData, IsBranch);
+    DROP TEMPORARY TABLE IF EXISTS DM_tmpOut;
+    CREATE TEMPORARY TABLE DM_tmpOut AS
+    SELECT l.StaffID, IFNULL(s.ObjectName1, '') AS StaffName, l.DebtAcctID AS AccountID, l.DebtObjID AS ObjectID,
+           IFNULL(o.ObjectName1, '') AS ObjectName1, l.DebtID, l.RefID, l.RefDate, IFNULL(l.DueDate, l.DebtDate) AS DueDate,
+           DATEDIFF(Date2, IFNULL(l.DueDate, l.DebtDate)) AS AgedDay, l.InvRemark, l.OrglID, t.Bal AS BaseBal,
+           IF(DATEDIFF(Date2, IFNULL(l.DueDate, l.DebtDate)) <= 0, t.Bal, 0) AS BaseDue,
+           IF(DATEDIFF(Date2, IFNULL(l.DueDate, l.DebtDate)) BETWEEN 1 AND vAged, t.Bal, 0) AS Base1,
+           IF(DATEDIFF(Date2, IFNULL(l.DueDate, l.DebtDate)) BETWEEN vAged + 1 AND 2 * vAged, t.Bal, 0) AS Base2,
+           IF(DATEDIFF(Date2, IFNULL(l.DueDate, l.DebtDate)) > 2 * vAged, t.Bal, 0) AS Base3, t.OBal AS OrglBal
+      FROM (SELECT x.DebtID, vSign * SUM(x.Debit - x.Credit) AS Bal, vSign * SUM(x.OrglDeb - x.OrglCrd) AS OBal
+              FROM DM_tmpLine x WHERE x.DebtID <> '' GROUP BY x.DebtID) t
+      JOIN DM_tblDebtList l ON l.DebtID = t.DebtID
+      LEFT JOIN CL_tblObjectList o ON o.ObjectID = l.DebtObjID
+      LEFT JOIN CL_tblObjectList s ON s.ObjectID = l.StaffID
+     WHERE (t.Bal <> 0 OR t.OBal <> 0)
+       AND (IFNULL(StaffID, '') IN ('', '%') OR l.StaffID = StaffID OR (StaffID = '<Listed>' AND l.StaffID IN
+            (SELECT p.PrintID FROM CZ_tblPrintListed p WHERE p.SessionID = SessionID AND p.ListID = 'CLOS')))
+     ORDER BY l.StaffID, l.DebtObjID, IFNULL(l.DueDate, l.DebtDate), l.RefID;
+    CALL DM_spReport_Output(OutputName, 'DebtStaff', IsReturn);
+END //
+
+-- The payment appointments of the documents with a balance at Date2 on the accounts of ListID (Sign 1 receivable, -1 payable): the
+-- promised date (DM_tblDebtPrm; none: the due date); iFilter 2 only the documents whose balance is on their account's own side.
+CREATE PROCEDURE DM_spReport_Schd(IN SessionID VARCHAR(50), IN Date2 DATE, IN AccountID VARCHAR(50), IN ObjGrpID VARCHAR(50),
+    IN ObjectID VARCHAR(50), IN StaffID VARCHAR(50), IN iData TINYINT, IN iFilter TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN,
+    IN OutputName VARCHAR(100), IN ListID VARCHAR(20), IN Name VARCHAR(20))
+BEGIN
+    DECLARE vSign INT DEFAULT IF(ListID LIKE '3%', -1, 1);
+    CALL DM_spReport_Line(SessionID, Date2, AccountID, ObjGrpID, ObjectID, ListID, iData, IsBranch);
+    DROP TEMPORARY TABLE IF EXISTS DM_tmpOut;
+    CREATE TEMPORARY TABLE DM_tmpOut AS
+    SELECT l.DebtID, l.RefID, l.RefDate, l.DebtDate, IFNULL(l.DueDate, l.DebtDate) AS DueDate,
+           IFNULL(p.PrmDate, IFNULL(l.DueDate, l.DebtDate)) AS PrmDate, l.DebtAcctID AS AccountID, l.DebtObjID AS ObjectID,
+           IFNULL(o.ObjectName1, '') AS ObjectName1, l.StaffID, l.InvRemark, l.OrglID, t.Bal AS BaseBal, t.OBal AS OrglBal
+      FROM (SELECT x.DebtID, vSign * SUM(x.Debit - x.Credit) AS Bal, vSign * SUM(x.OrglDeb - x.OrglCrd) AS OBal
+              FROM DM_tmpLine x WHERE x.DebtID <> '' GROUP BY x.DebtID) t
+      JOIN DM_tblDebtList l ON l.DebtID = t.DebtID
+      LEFT JOIN DM_tblDebtPrm p ON p.DebtID = l.DebtID
+      LEFT JOIN CL_tblObjectList o ON o.ObjectID = l.DebtObjID
+     WHERE (t.Bal <> 0 OR t.OBal <> 0) AND (IFNULL(iFilter, 1) <> 2 OR t.Bal > 0)
+       AND (IFNULL(StaffID, '') IN ('', '%') OR l.StaffID = StaffID)
+     ORDER BY IFNULL(p.PrmDate, IFNULL(l.DueDate, l.DebtDate)), l.RefID;
+    CALL DM_spReport_Output(OutputName, Name, IsReturn);
+END //
+
+CREATE PROCEDURE DM_rptARschd(IN SessionID VARCHAR(50), IN Date2 DATE, IN AccountID VARCHAR(50), IN ObjGrpID VARCHAR(50),
+    IN ObjectID VARCHAR(50), IN StaffID VARCHAR(50), IN iData TINYINT, IN iFilter TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN,
+    IN OutputName VARCHAR(100))
+BEGIN
+    CALL DM_spReport_Schd(SessionID, Date2, AccountID, ObjGrpID, ObjectID, StaffID, iData, iFilter, IsBranch, IsReturn, OutputName, '1%', 'ARschd');
+END //
+
+CREATE PROCEDURE DM_rptAPschd(IN SessionID VARCHAR(50), IN Date2 DATE, IN AccountID VARCHAR(50), IN ObjGrpID VARCHAR(50),
+    IN ObjectID VARCHAR(50), IN StaffID VARCHAR(50), IN iData TINYINT, IN iFilter TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN,
+    IN OutputName VARCHAR(100))
+BEGIN
+    CALL DM_spReport_Schd(SessionID, Date2, AccountID, ObjGrpID, ObjectID, StaffID, iData, iFilter, IsBranch, IsReturn, OutputName, '3%', 'APschd');
+END //
+
+-- The payable documents with a credit balance at Date2, to approve their payment (DM_rpt30Appro reads z<OutputName>_DM_tmp30Appro1).
+CREATE PROCEDURE DM_rpt30Appro(IN SessionID VARCHAR(50), IN Date2 DATE, IN AccountID VARCHAR(50), IN ObjGrpID VARCHAR(50),
+    IN ObjectID VARCHAR(50), IN iData TINYINT, IN IsBranch BOOLEAN, IN OutputName VARCHAR(100))
+BEGIN
+    CALL DM_spReport_Schd(SessionID, Date2, AccountID, ObjGrpID, ObjectID, '', iData, 2, IsBranch, FALSE, OutputName, '3%', '30Appro');
+END //
+
+-- A statement to compare debts with an object (the receivable, payable and both-sides screens: ListID '1%', '3%', '%'): iReport 3
+-- each account's opening, period and closing balance (Bal); 4 the period's lines by date (Date); 2 the lines of each voucher (Item);
+-- else each document's opening, period and closing balance (Ref). SignID is the signer the print shows.
+CREATE PROCEDURE DM_spReport_Compared(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN AccountID VARCHAR(50),
+    IN ObjGrpID VARCHAR(50), IN ObjectID VARCHAR(50), IN iData TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN iReport TINYINT,
+    IN SignID VARCHAR(50), IN OutputName VARCHAR(100), IN ListID VARCHAR(20), IN Name VARCHAR(20))
+BEGIN
+    CALL DM_spReport_Line(SessionID, Date2, AccountID, ObjGrpID, ObjectID, ListID, iData, IsBranch);
+    DROP TEMPORARY TABLE IF EXISTS DM_tmpOut;
+    IF iReport IN (2, 4) THEN
+        CREATE TEMPORARY TABLE DM_tmpOut AS
+        SELECT x.ObjectID, IFNULL(o.ObjectName1, '') AS ObjectName1, x.AccountID, x.DocumentDate, x.DocumentID, x.TransID, x.Memo1,
+               x.Remark1, x.Debit, x.Credit, x.OrglID, x.OrglDeb, x.OrglCrd, IFNULL(l.RefID, '') AS RefID, IFNULL(SignID, '') AS SignID
+          FROM DM_tmpLine x LEFT JOIN DM_tblDebtList l ON l.DebtID = x.DebtID LEFT JOIN CL_tblObjectList o ON o.ObjectID = x.ObjectID
+         WHERE x.DocumentDate >= Date1
+         ORDER BY x.ObjectID, x.AccountID, x.DocumentDate, x.DocumentID, x.iRow;
+        CALL DM_spReport_Output(OutputName, CONCAT(Name, IF(iReport = 2, 'Item', 'Date')), IsReturn);
+    ELSE
+        CREATE TEMPORARY TABLE DM_tmpOut AS
+        SELECT t.ObjectID, IFNULL(o.ObjectName1, '') AS ObjectName1, t.AccountID, IFNULL(l.RefID, '') AS RefID, l.RefDate, l.DueDate,
+               l.InvRemark, t.OrglID, t.BalA AS BaseA, t.DebB AS Debit, t.CrdB AS Credit, t.BalA + t.DebB - t.CrdB AS BaseC,
+               t.OBalA AS OrglA, t.ODebB AS OrglDeb, t.OCrdB AS OrglCrd, t.OBalA + t.ODebB - t.OCrdB AS OrglC, IFNULL(SignID, '') AS SignID
+          FROM (SELECT x.ObjectID, x.AccountID, x.OrglID, IF(iReport = 3, '', x.DebtID) AS DebtID,
+                       SUM(IF(x.DocumentDate < Date1, x.Debit - x.Credit, 0)) AS BalA, SUM(IF(x.DocumentDate >= Date1, x.Debit, 0)) AS DebB,
+                       SUM(IF(x.DocumentDate >= Date1, x.Credit, 0)) AS CrdB, SUM(IF(x.DocumentDate < Date1, x.OrglDeb - x.OrglCrd, 0)) AS OBalA,
+                       SUM(IF(x.DocumentDate >= Date1, x.OrglDeb, 0)) AS ODebB, SUM(IF(x.DocumentDate >= Date1, x.OrglCrd, 0)) AS OCrdB
+                  FROM DM_tmpLine x GROUP BY x.ObjectID, x.AccountID, x.OrglID, IF(iReport = 3, '', x.DebtID)) t
+          LEFT JOIN DM_tblDebtList l ON l.DebtID = t.DebtID
+          LEFT JOIN CL_tblObjectList o ON o.ObjectID = t.ObjectID
+         WHERE t.BalA <> 0 OR t.DebB <> 0 OR t.CrdB <> 0 OR t.OBalA <> 0 OR t.ODebB <> 0 OR t.OCrdB <> 0
+         ORDER BY t.ObjectID, t.AccountID, l.DebtDate, l.RefID;
+        CALL DM_spReport_Output(OutputName, CONCAT(Name, IF(iReport = 3, 'Bal', 'Ref')), IsReturn);
+    END IF;
+END //
+
+CREATE PROCEDURE DM_rptARCompared(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN AccountID VARCHAR(50), IN ObjGrpID VARCHAR(50),
+    IN ObjectID VARCHAR(50), IN iData TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN iReport TINYINT, IN SignID VARCHAR(50),
+    IN OutputName VARCHAR(100))
+BEGIN
+    CALL DM_spReport_Compared(SessionID, Date1, Date2, AccountID, ObjGrpID, ObjectID, iData, IsBranch, IsReturn, iReport, SignID, OutputName, '1%', 'ARCompared');
+END //
+
+CREATE PROCEDURE DM_rptAPCompared(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN AccountID VARCHAR(50), IN ObjGrpID VARCHAR(50),
+    IN ObjectID VARCHAR(50), IN iData TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN iReport TINYINT, IN SignID VARCHAR(50),
+    IN OutputName VARCHAR(100))
+BEGIN
+    CALL DM_spReport_Compared(SessionID, Date1, Date2, AccountID, ObjGrpID, ObjectID, iData, IsBranch, IsReturn, iReport, SignID, OutputName, '3%', 'APCompared');
+END //
+
+CREATE PROCEDURE DM_rptDMCompared(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN AccountID VARCHAR(50), IN ObjGrpID VARCHAR(50),
+    IN ObjectID VARCHAR(50), IN iData TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN iReport TINYINT, IN SignID VARCHAR(50),
+    IN OutputName VARCHAR(100))
+BEGIN
+    CALL DM_spReport_Compared(SessionID, Date1, Date2, AccountID, ObjGrpID, ObjectID, iData, IsBranch, IsReturn, iReport, SignID, OutputName, '%', 'DMCompared');
+END //
+
 DELIMITER ;
