@@ -390,4 +390,30 @@ BEGIN
     CALL DM_spReport_Compared(SessionID, Date1, Date2, AccountID, ObjGrpID, ObjectID, iData, IsBranch, IsReturn, iReport, SignID, OutputName, '%', 'DMCompared');
 END //
 
+-- The interest lines (DM_tblInterestDetail) of the interest runs ending in Date1..Date2 on AccountID ('' or '%': all, else the accounts
+-- under it) and the documents of ObjectID ('' or '%': all); written as z<OutputName>_DM_tmp52Interest, which the pivot reads.
+CREATE PROCEDURE DM_rpt52Interest(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN AccountID VARCHAR(50), IN ObjectID VARCHAR(50),
+    IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
+BEGIN
+    SET @DM_tbl = CONCAT('`z', REPLACE(CONCAT(IFNULL(OutputName, ''), '_DM_tmp52Interest'), '`', '``'), '`');
+    SET @DM_sql = CONCAT('DROP TABLE IF EXISTS ', @DM_tbl);
+    PREPARE DM_stmt FROM @DM_sql; EXECUTE DM_stmt; DEALLOCATE PREPARE DM_stmt;
+    DROP TEMPORARY TABLE IF EXISTS DM_tmpOut;
+    CREATE TEMPORARY TABLE DM_tmpOut AS
+    SELECT i.MRowID, i.BranchID, i.DebtAcctID AS AccountID, l.DebtObjID AS ObjectID, IFNULL(o.ObjectName1, '') AS ObjectName1, l.RefID,
+           l.RefDate, l.DueDate, d.Date1, d.Date2, d.DebtCalc, d.InterDay, d.InterRate, d.InterAmt, d.TaxAmt, d.Remark1, i.Memo1
+      FROM DM_tblInterest i
+      JOIN DM_tblInterestDetail d ON d.MRowID = i.MRowID
+      LEFT JOIN DM_tblDebtList l ON l.DebtID = d.DebtID
+      LEFT JOIN CL_tblObjectList o ON o.ObjectID = l.DebtObjID
+     WHERE i.Date2 BETWEEN Date1 AND Date2
+       AND (IFNULL(AccountID, '') IN ('', '%', '<Listed>') OR i.DebtAcctID LIKE CONCAT(AccountID, '%'))
+       AND (IFNULL(ObjectID, '') IN ('', '%', '<Listed>') OR l.DebtObjID = ObjectID)
+     ORDER BY i.DebtAcctID, l.DebtObjID, l.RefID, d.Date1;
+    SET @DM_sql = CONCAT('CREATE TABLE ', @DM_tbl, ' AS SELECT o.* FROM DM_tmpOut o');
+    PREPARE DM_stmt FROM @DM_sql; EXECUTE DM_stmt; DEALLOCATE PREPARE DM_stmt;
+    IF IFNULL(IsReturn, 1) THEN SELECT o.* FROM DM_tmpOut o; END IF;
+    DROP TEMPORARY TABLE IF EXISTS DM_tmpOut;
+END //
+
 DELIMITER ;
