@@ -1,4 +1,5 @@
 Imports DevExpress.XtraGrid.Views.Grid
+Imports Welvotro.AP
 Imports Welvotro.DM
 
 <Collection("Program")>
@@ -24,10 +25,11 @@ Public Class DMTests
 
     ' A debt account, an object that is customer and staff, and a bank; the documents and contracts T7* cleared.
     Private Shared Sub Clear()
-        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('T7A', 'Phải thu thử', 3)")
+        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('T7A', 'Phải thu thử', 3), ('131T7', 'Phải thu thử', 3)")
         Exec("INSERT IGNORE INTO CL_tblForgList (ForgID, ForgName, FixedRate) VALUES ('VND', 'Đồng', 1)")
-        Exec("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, StaffID, IsCustomer, IsEmployee) VALUES ('T7O', 'Khách thử', 'T7O', 1, 1)")
-        Exec("DELETE FROM GA_tblEntryDetail WHERE DebtID LIKE 'T7%'")
+        Exec("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, StaffID, IsCustomer, IsEmployee, DebtRecAcctID, OrglID) VALUES ('T7O', 'Khách thử', 'T7O', 1, 1, 'T7A', 'VND')")
+        Exec("DELETE FROM GA_tblEntryDetail WHERE DebtID LIKE 'T7%' OR MRowID IN (SELECT e.MRowID FROM GA_tblEntry e WHERE e.DocumentID LIKE 'T7%')")
+        Exec("DELETE FROM GA_tblEntry WHERE DocumentID LIKE 'T7%'")
         Exec("DELETE FROM GA_tblEntry WHERE MRowID LIKE 'T7%'")
         Exec("DELETE FROM DM_tblDebtList WHERE RefID LIKE 'T7%'")
         JS_dtAcct = Nothing : JS_dtObject = Nothing : JS_dtOrgl = Nothing
@@ -35,7 +37,7 @@ Public Class DMTests
 
     <Fact>
     Public Sub EveryMenuCodeOpens()
-        For Each code In {"DM", "DMC", "DML", "DMI", "DM11", "DM51"}
+        For Each code In {"DML", "DMI", "DM11", "DM51", "DZA"}
             Dim screen = Session.Open(code)
             Assert.True(screen IsNot Nothing, code)
             screen.Close()
@@ -75,6 +77,81 @@ Public Class DMTests
             list.ListDel()
         Next
         Assert.Equal({"T7D2"}, Rows("SELECT RefID FROM DM_tblDebtList WHERE RefID LIKE 'T7D%'"))
+    End Sub
+
+    ' A USD document of T7O on 131T7: 100 USD sold at 25,000 on the day Days ago (voucher T7S), 20 USD paid back at 25,000 today (T7R).
+    Private Shared Sub Document(days As Integer)
+        Exec("INSERT INTO DM_tblDebtList (DebtID, RefID, DebtDate, DueDate, DebtAcctID, DebtObjID, OrglID, OrglRate, BranchID) VALUES " &
+             "('T7U', 'T7U', CURDATE() - INTERVAL " & days & " DAY, CURDATE() - INTERVAL " & days & " DAY, '131T7', 'T7O', 'USD', 25000, '" & JS_BranchID & "')")
+        Exec("INSERT INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, TransID, BranchID) VALUES ('T7S', 'T7S', CURDATE() - INTERVAL " & days & " DAY, 'SO', '" & JS_BranchID & "'), ('T7R', 'T7R', CURDATE(), 'CR', '" & JS_BranchID & "')")
+        Exec("INSERT INTO GA_tblEntryDetail (RowID, MRowID, AccountID, Debit, Credit, OrglAmt, OrglID, DebtObjID, DebtID, iRow) VALUES " &
+             "('T7S1', 'T7S', '131T7', 2500000, 0, 100, 'USD', 'T7O', 'T7U', 1), ('T7S2', 'T7S', 'T7B511', 0, 2500000, 0, 'VND', '', '', 2), " &
+             "('T7R1', 'T7R', '131T7', 0, 500000, 20, 'USD', 'T7O', 'T7U', 1), ('T7R2', 'T7R', 'T7B111', 500000, 0, 0, 'VND', '', '', 2)")
+    End Sub
+
+    ' Entered with only its object, a document takes the object's receivable account and currency, and saves with them.
+    <Fact>
+    Public Sub DebtDocumentSavesWithItsObjectsAccount()
+        Clear()
+        Dim screen = Session.Open("DM")
+        Using Session.Answer(DialogResult.OK)
+            Session.Press(screen, "btnAdd")
+            Session.Enter(screen, "slkDealObjID", "T7O")
+            Session.Enter(screen, "txtRefID", "T7D9")
+            Session.Enter(screen, "txtInvRemark", "Bán hàng thử")
+            Session.Press(screen, "btnSave")
+        End Using
+        Assert.Equal({"T7O/T7A/VND"}, Rows("SELECT CONCAT(DebtObjID, '/', DebtAcctID, '/', OrglID) FROM DM_tblDebtList WHERE RefID = 'T7D9'"))
+    End Sub
+
+    ' The debt trial of DM16 puts the document's sale before the period in its opening debit and the payment in the period's credit.
+    <Fact>
+    Public Sub DebtTrialSplitsOpeningAndPeriod()
+        Clear()
+        Document(40)
+        Dim screen = Session.Open("DM16")
+        Session.Find(Of AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date1 = Today.AddDays(-10)
+        Session.Find(Of AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date2 = Today
+        Session.Find(Of AP_ucPrintListed)(screen, "AP_AcctListed1").Text = "131T7"
+        Session.Press(screen, "btnGrid")
+        Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
+        Assert.Equal(1, grid.RowCount)
+        Assert.Equal({2500000D, 500000D, 2000000D, 80D}, {"BaseDebA", "BaseCrdB", "BaseDebC", "OrglDebC"}.Select(Function(c) CDec(grid.GetRowCellValue(0, c))).ToArray())
+    End Sub
+
+    ' Revaluing at 26,000 brings the 80 USD left (2,000,000) to 2,080,000: a general journal voucher debits the document by 80,000
+    ' against the offset account, and a second revaluation at the same rate finds nothing left to adjust.
+    <Fact>
+    Public Sub RevaluationPostsTheDifferenceOnce()
+        Clear()
+        Document(40)
+        Dim eva As New DM_clsEvaluate With {.BranchID = JS_BranchID, .Date2 = Today, .DebtAcctID = "131T7", .DebtObjID = "", .OrglID = "USD", .OrglRate = 26000, .iData = 0}
+        eva.EvaLoad()
+        Assert.Equal(80000D, CDec(eva.DetailData.Rows.Cast(Of DataRow).Single()("BaseAdj")))
+        eva.SessionID = JS_NewID() : eva.DocumentID = "T7GJ" : eva.OffAcctID = "T7B413" : eva.Memo1 = "Đánh giá lại" : eva.iData = 1
+        Assert.True(eva.DetailSave1() AndAlso eva.DetailSave2())
+        Assert.Equal({"131T7/80000.0000/0.0000/T7U", "T7B413/0.0000/80000.0000/"},
+                     Rows("SELECT CONCAT(d.AccountID, '/', d.Debit, '/', d.Credit, '/', d.DebtID) FROM GA_tblEntryDetail d JOIN GA_tblEntry e ON e.MRowID = d.MRowID WHERE e.DocumentID = 'T7GJ' AND e.TransID = 'GJ' ORDER BY d.iRow"))
+        eva.iData = 0
+        eva.EvaLoad()
+        Assert.Equal(0, eva.DetailData.Rows.Count)
+    End Sub
+
+    ' The debt check (DZT) lists a line that carries a document on another account than the document's.
+    <Fact>
+    Public Sub CheckingListsALineOnAnotherAccount()
+        Clear()
+        Document(5)
+        Exec("UPDATE GA_tblEntryDetail SET AccountID = '131T72' WHERE RowID = 'T7R1'")
+        Dim screen = Session.Open("DZT")
+        Session.Find(Of AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date1 = Today.AddDays(-10)
+        Session.Find(Of AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date2 = Today
+        Using Session.Answer(DialogResult.OK)
+            Session.Press(screen, "btnOK")
+        End Using
+        Dim grid = Session.Find(Of GridView)(screen, "dgvList")
+        Dim found = Enumerable.Range(0, grid.RowCount).Where(Function(i) CStr(grid.GetRowCellValue(i, "DocumentID")).StartsWith("T7"))
+        Assert.Equal({"T7R/131T72"}, found.Select(Function(i) grid.GetRowCellValue(i, "DocumentID") & "/" & grid.GetRowCellValue(i, "AccountID")).ToArray())
     End Sub
 
 End Class
