@@ -1,4 +1,4 @@
-Imports DevExpress.XtraGrid.Views.Grid
+﻿Imports DevExpress.XtraGrid.Views.Grid
 Imports Welvotro.MZ
 
 ' MZ's cost screens: the norm price list MZ12 of a product T9ZP (materials 10, labour 5, overhead 2 a unit), the unfinished
@@ -97,5 +97,61 @@ Public Class MZTests
         Assert.True(rates.ListSave())
         rates.ListLoad()
         Assert.Equal(60D, CDec(rates.ListData.Rows.Cast(Of DataRow).Single(Function(r) CStr(r("ItemID")) = Product)("Track02")))
+    End Sub
+
+    Private Shared Function Allocation(screen As Form, Optional load As Boolean = True) As MZ_clsJobAllo
+        If load Then Session.Press(screen, "btnData")
+        Dim list = Session.Find(Of MZ_clsJobAllo)(screen, "List")
+        list.JobBind.Position = list.JobList.Rows.IndexOf(list.JobList.Select("JobID = 'J9Z'")(0))
+        Application.DoEvents()
+        Return list
+    End Function
+
+    ' MZJ: "auto" gives the product that J9Z turned out in the period the centre's default ratios of its group; edited and saved, they come back.
+    <Fact>
+    Public Sub JobAllo_AutoTakesTheDefaultRatiosAndTheSaveKeepsTheEdit()
+        Clear()
+        Exec("DELETE FROM MZ_tblJobAllo WHERE JobID = 'J9Z'")
+        Exec("INSERT IGNORE INTO CL_tblJobList (JobID, JobName1) VALUES ('J9Z', 'Xưởng thử')")
+        Exec("UPDATE CL_tblItemList SET ItemGrpID = 'G9Z' WHERE ItemID = '" & Product & "'")
+        Exec("REPLACE INTO MZ_tblJobDefault (JobID, ItemGrpID, Ratio1, Ratio2, Ratio7) VALUES ('J9Z', 'G9Z', 2, 3, 4)")
+        Dim screen = Session.Open("MZJ")
+        Dim day = CDate(CallByName(Session.Find(Of Object)(screen, "AP_PeriodDate1"), "Date2", CallType.Get))
+        Exec("REPLACE INTO GA_tblEntry (MRowID, DocumentDate, TransID) VALUES ('T9ZE', '" & day.ToString("yyyy-MM-dd") & "', 'II')")
+        Exec("REPLACE INTO IM_tblEntryItem (RowID, MRowID, ItemID, JobID, QtyUM1, IsInput) VALUES ('T9ZE1', 'T9ZE', '" & Product & "', 'J9Z', 10, 1)")
+        Dim list = Allocation(screen)
+        Using Session.Answer(DialogResult.OK)
+            Invoke(screen, "btnAuto_MenuItemClick", New Button With {.Tag = "Auto2"}, EventArgs.Empty)
+        End Using
+        Assert.Equal(Product & " 2 3 4", list.ItemList.Rows(0)("ItemID") & " " & String.Join(" ", {"Ratio1", "Ratio2", "Ratio7"}.Select(Function(c) CDec(list.ItemList.Rows(0)(c)).ToString("0.##"))))
+        Session.Press(screen, "btnEdit")
+        list = Allocation(screen, False)
+        list.ItemList.Rows(0)("Ratio1") = 5D
+        Session.Press(screen, "btnSave")
+        list = Allocation(Session.Open("MZJ"))
+        Assert.Equal(5D, CDec(list.ItemList.Rows(0)("Ratio1")))
+    End Sub
+
+    ' MZ92: J9Z's 900 of materials and 300 of overhead go to its two products of 10 units each, materials 2:1 by their ratios, overhead
+    ' evenly; each receipt line takes its product's cost, and the reset takes it back.
+    <Fact>
+    Public Sub RealCost_AllocatesTheCentresCostByRatioAndTheResetClearsIt()
+        Clear()
+        Exec("DELETE FROM MZ_tblJobAllo WHERE JobID = 'J9Z'")
+        Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1) VALUES ('T9ZQ', 'Quần thử')")
+        Exec("REPLACE INTO GA_tblEntry (MRowID, DocumentDate, TransID) VALUES ('T9ZE', '2026-11-10', 'II'), ('T9ZG', '2026-11-05', 'GA')")
+        Exec("DELETE FROM IM_tblEntryItem WHERE MRowID = 'T9ZE'")
+        Exec("INSERT INTO IM_tblEntryItem (RowID, MRowID, ItemID, JobID, QtyUM1, IsInput) VALUES ('T9ZE1', 'T9ZE', '" & Product & "', 'J9Z', 10, 1), ('T9ZE2', 'T9ZE', 'T9ZQ', 'J9Z', 10, 1)")
+        Exec("DELETE FROM GA_tblEntryDetail WHERE MRowID = 'T9ZG'")
+        Exec("INSERT INTO GA_tblEntryDetail (RowID, MRowID, AccountID, Debit, JobID) VALUES ('T9ZG1', 'T9ZG', '6211', 900, 'J9Z'), ('T9ZG2', 'T9ZG', '6271', 300, 'J9Z')")
+        Exec("INSERT INTO MZ_tblJobAllo (Date2, JobID, ItemID, Ratio1) VALUES ('2026-11-30', 'J9Z', '" & Product & "', 2)")
+        Dim para As New JS_ParaFR With {.Date1 = #11/1/2026#, .Date2 = #11/30/2026#, .iData = 1, .BranchID = ""}
+        Using screen As New MZ_frmRealCost
+            Assert.True(screen.RunCalc(para))
+            Assert.Equal({"T9ZE1 750", "T9ZE2 450"}, Rows("SELECT CONCAT(RowID, ' ', ROUND(CostAmt)) FROM IM_tblEntryItem WHERE MRowID = 'T9ZE' ORDER BY RowID"))
+            Assert.True(screen.RunReset(para))
+            JS_Funs.JS_WaitFormClose()
+        End Using
+        Assert.Equal({"0"}, Rows("SELECT CONCAT(ROUND(SUM(CostAmt)), '') FROM IM_tblEntryItem WHERE MRowID = 'T9ZE'"))
     End Sub
 End Class

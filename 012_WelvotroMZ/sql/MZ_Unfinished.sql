@@ -119,4 +119,26 @@ BEGIN
     DEALLOCATE PREPARE MZ_stmt;
 END //
 
+-- Unfinished by production order ("Tính dở dang theo LSX"): for each product of the branch's production orders (MM_tblOrderF) up to
+-- the period's end, what was ordered and not yet received into stock against the order by then (IM_tblEntryItem.MOMRowID), staged
+-- under the SessionID as the lines' unfinished quantities.
+CREATE PROCEDURE MZ_spUnfinishedF_Calc(IN SessionID VARCHAR(20), IN BranchID VARCHAR(10), IN PeriodID VARCHAR(10), IN OutputName VARCHAR(50))
+BEGIN
+    DECLARE vDate2 DATE DEFAULT LAST_DAY(STR_TO_DATE(CONCAT(REPLACE(IFNULL(PeriodID, ''), '/', '-'), '-01'), '%Y-%m-%d'));
+    DELETE f FROM MZ_tblUnfinishedF f WHERE f.SessionID = SessionID AND f.MRowID = '';
+    DROP TEMPORARY TABLE IF EXISTS MZ_ttOrderIn;
+    CREATE TEMPORARY TABLE MZ_ttOrderIn AS
+    SELECT i.MOMRowID, i.ItemID, i.ColorID, i.SizeID, SUM(i.QtyUM1) AS QtyIn
+      FROM IM_tblEntryItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID
+     WHERE i.MOMRowID <> '' AND i.IsInput = 1 AND e.DocumentDate <= vDate2
+     GROUP BY i.MOMRowID, i.ItemID, i.ColorID, i.SizeID;
+    INSERT INTO MZ_tblUnfinishedF (SessionID, FItemID, FColorID, FSizeID, QtyUM1U)
+    SELECT SessionID, f.FItemID, f.FColorID, f.FSizeID, SUM(f.QtyUM1) - IFNULL(MAX(n.QtyIn), 0)
+      FROM MM_tblOrder o JOIN MM_tblOrderF f ON f.MRowID = o.MRowID
+      LEFT JOIN MZ_ttOrderIn n ON n.MOMRowID = o.MRowID AND n.ItemID = f.FItemID AND n.ColorID = f.FColorID AND n.SizeID = f.FSizeID
+     WHERE o.OrderDate <= vDate2 AND (IFNULL(BranchID, '') = '' OR o.BranchID = BranchID)
+     GROUP BY o.MRowID, f.FItemID, f.FColorID, f.FSizeID
+    HAVING SUM(f.QtyUM1) - IFNULL(MAX(n.QtyIn), 0) > 0;
+END //
+
 DELIMITER ;

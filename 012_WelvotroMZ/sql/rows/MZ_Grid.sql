@@ -168,3 +168,23 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('MZ62', 'QtyUM1', 'QtyUM1', N'Số lượng', 100, 1, 0, 'N2', 7, 1, 1, 1, 0),
 ('MZ62', 'QtyUM2', 'QtyUM2', N'Số lượng 2', 100, 1, 0, 'N2', 8, 1, 1, 1, 0),
 ('MZ62', 'CostAmt', 'CostAmt', N'Giá trị', 100, 1, 0, 'N2', 9, 1, 1, 1, 0);
+-- MZJ: the cost centres (J), the products allocated to the one chosen (I), and the default ratios by item group (D, MZ_frmJobDefault).
+INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly) VALUES
+('MZJJ', N'Cấu trúc phân bổ chi phí - TTCP', 1),
+('MZJI', N'Cấu trúc phân bổ chi phí - sản phẩm', 0),
+('MZJD', N'Hệ số phân bổ mặc định', 0);
+INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex, ColBand, IsSum, IsVisible, IsAllowEdit) VALUES
+('MZJJ', 'JobID', 'JobID', N'TTCP', 80, 4, 0, '', 1, 0, 0, 1, 0),
+('MZJJ', 'JobName1', 'JobName1', N'Tên TTCP', 200, 4, 0, '', 2, 0, 0, 1, 0),
+('MZJJ', 'ItemCount', 'ItemCount', N'Số SP', 60, 1, 0, 'N0', 3, 0, 0, 1, 0),
+('MZJI', 'ItemID', 'ItemID', N'Sản phẩm', 100, 4, 0, '', 1, 0, 0, 1, 0),
+('MZJI', 'ItemName1', 'ItemName1', N'Tên sản phẩm', 200, 4, 0, '', 2, 0, 0, 1, 0),
+('MZJI', 'UMID1', 'UMID1', N'ĐVT', 60, 4, 0, '', 3, 0, 0, 1, 0),
+('MZJI', 'Ratio1', 'Ratio1', N'Hệ số NVL', 90, 1, 0, 'N4', 4, 0, 0, 1, 1),
+('MZJI', 'Ratio2', 'Ratio2', N'Hệ số NC', 90, 1, 0, 'N4', 5, 0, 0, 1, 1),
+('MZJI', 'Ratio7', 'Ratio7', N'Hệ số SXC', 90, 1, 0, 'N4', 6, 0, 0, 1, 1),
+('MZJD', 'ItemGrpID', 'ItemGrpID', N'Nhóm hàng', 100, 4, 6, '', 1, 0, 0, 1, 1),
+('MZJD', 'ItemGrpName1', 'ItemGrpName1', N'Tên nhóm hàng', 200, 4, 0, '', 2, 0, 0, 1, 0),
+('MZJD', 'Ratio1', 'Ratio1', N'Hệ số NVL', 90, 1, 0, 'N4', 3, 0, 0, 1, 1),
+('MZJD', 'Ratio2', 'Ratio2', N'Hệ số NC', 90, 1, 0, 'N4', 4, 0, 0, 1, 1),
+('MZJD', 'Ratio7', 'Ratio7', N'Hệ số SXC', 90, 1, 0, 'N4', 5, 0, 0, 1, 1);
