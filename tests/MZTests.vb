@@ -154,4 +154,35 @@ Public Class MZTests
         End Using
         Assert.Equal({"0"}, Rows("SELECT CONCAT(ROUND(SUM(CostAmt)), '') FROM IM_tblEntryItem WHERE MRowID = 'T9ZE'"))
     End Sub
+
+    ' MZ94: J9Z's 900 of materials and 300 of overhead in 2026/10 move to 1541 in one entry; a second run replaces it.
+    <Fact>
+    Public Sub Ending_MovesTheCentresCostsToUnfinishedAndARerunReplacesTheEntry()
+        Exec("DELETE d FROM GA_tblEntryDetail d JOIN GA_tblEntry e ON e.MRowID = d.MRowID WHERE e.SysID = 'MZ94' OR e.MRowID = 'T9ZK'")
+        Exec("DELETE FROM GA_tblEntry WHERE SysID = 'MZ94' OR MRowID = 'T9ZK'")
+        Exec("INSERT INTO GA_tblEntry (MRowID, DocumentDate, TransID) VALUES ('T9ZK', '2026-10-05', 'GA')")
+        Exec("INSERT INTO GA_tblEntryDetail (RowID, MRowID, AccountID, Debit, JobID) VALUES ('T9ZK1', 'T9ZK', '6211', 900, 'J9Z'), ('T9ZK2', 'T9ZK', '6271', 300, 'J9Z'), ('T9ZK3', 'T9ZK', '6421', 50, 'J9Z')")
+        Dim para As New JS_ParaFR With {.PeriodID = "2026/10", .Date2 = #10/31/2026#, .BranchID = "", .AccountID = "1541", .iData = 1}
+        Using screen As New MZ_frmEnding
+            Assert.True(screen.RunCalc(para))
+            Assert.True(screen.RunCalc(para))
+        End Using
+        Assert.Equal({"1541 J9Z 1200 0", "6211 J9Z 0 900", "6271 J9Z 0 300"}, Rows("SELECT CONCAT(d.AccountID, ' ', d.JobID, ' ', ROUND(d.Debit), ' ', ROUND(d.Credit)) " &
+            "FROM GA_tblEntry e JOIN GA_tblEntryDetail d ON d.MRowID = e.MRowID WHERE e.SysID = 'MZ94' ORDER BY d.AccountID"))
+    End Sub
+
+    ' MZ91: the 4 units J9Z turned out cost 4 * (10 + 5 + 2) at MZ12's norm; applied, the receipt line takes it.
+    <Fact>
+    Public Sub NormCost_CostsTheReceiptsAtTheNormAndAppliesIt()
+        Clear()
+        Exec("INSERT INTO MZ_tblInputUnit (MRowID, PeriodID, Memo1) VALUES ('T9ZU', '2026/09', 'T9Z')")
+        Exec("INSERT INTO MZ_tblInputUnitItem (MRowID, ItemID, CostAmt1, CostAmt2, CostAmt7) VALUES ('T9ZU', '" & Product & "', 10, 5, 2)")
+        Exec("REPLACE INTO GA_tblEntry (MRowID, DocumentDate, TransID) VALUES ('T9ZN', '2026-09-10', 'II')")
+        Exec("REPLACE INTO IM_tblEntryItem (RowID, MRowID, ItemID, JobID, QtyUM1, IsInput) VALUES ('T9ZN1', 'T9ZN', '" & Product & "', 'J9Z', 4, 1)")
+        Using screen As New MZ_frmNormCost
+            Assert.True(screen.RunCalc(New JS_ParaFR With {.Date1 = #9/1/2026#, .Date2 = #9/30/2026#, .iData = 1, .IsChecked = True}))
+        End Using
+        Assert.Equal({"40 20 8"}, Rows("SELECT CONCAT(ROUND(CostAmt1), ' ', ROUND(CostAmt2), ' ', ROUND(CostAmt7)) FROM MZ_tblNormCost WHERE ItemID = '" & Product & "' AND Date2 = '2026-09-30'"))
+        Assert.Equal({"68"}, Rows("SELECT CONCAT(ROUND(CostAmt), '') FROM IM_tblEntryItem WHERE RowID = 'T9ZN1'"))
+    End Sub
 End Class

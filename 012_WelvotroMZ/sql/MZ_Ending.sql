@@ -23,7 +23,7 @@ BEGIN
      GROUP BY d.AccountID, d.JobID
     HAVING SUM(d.Debit - d.Credit) <> 0;
     IF EXISTS (SELECT 1 FROM MZ_ttEnding t) THEN
-        SET vNo = LPAD((SELECT COUNT(*) + 1 FROM GA_tblEntry e WHERE e.TransID = 'GJ'), IFNULL(NULLIF(LenNo, 0), 4), '0');
+        SET vNo = LPAD((SELECT COUNT(*) + 1 FROM GA_tblEntry e WHERE e.TransID = 'GJ' AND e.SysID = 'MZ94'), IFNULL(NULLIF(LenNo, 0), 4), '0');
         SET vNo = IF(IFNULL(IsFront, 1), CONCAT(IFNULL(FixedID, ''), vNo), CONCAT(vNo, IFNULL(FixedID, '')));
         INSERT INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, Memo1, Memo2, BranchID, TransID, iData, SysID, CreatorID)
         VALUES (vID, vNo, Date2, CONCAT('Kết chuyển chi phí dở dang, tháng: ', PeriodID), CONCAT('Costing, Period: ', PeriodID),
