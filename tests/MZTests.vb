@@ -1,4 +1,4 @@
-Imports DevExpress.XtraGrid.Views.Grid
+﻿Imports DevExpress.XtraGrid.Views.Grid
 Imports Welvotro.MZ
 
 ' MZ's cost screens: the norm price list MZ12 of a product T9ZP (materials 10, labour 5, overhead 2 a unit), the unfinished
@@ -97,5 +97,92 @@ Public Class MZTests
         Assert.True(rates.ListSave())
         rates.ListLoad()
         Assert.Equal(60D, CDec(rates.ListData.Rows.Cast(Of DataRow).Single(Function(r) CStr(r("ItemID")) = Product)("Track02")))
+    End Sub
+
+    Private Shared Function Allocation(screen As Form, Optional load As Boolean = True) As MZ_clsJobAllo
+        If load Then Session.Press(screen, "btnData")
+        Dim list = Session.Find(Of MZ_clsJobAllo)(screen, "List")
+        list.JobBind.Position = list.JobList.Rows.IndexOf(list.JobList.Select("JobID = 'J9Z'")(0))
+        Application.DoEvents()
+        Return list
+    End Function
+
+    ' MZJ: "auto" gives the product that J9Z turned out in the period the centre's default ratios of its group; edited and saved, they come back.
+    <Fact>
+    Public Sub JobAllo_AutoTakesTheDefaultRatiosAndTheSaveKeepsTheEdit()
+        Clear()
+        Exec("DELETE FROM MZ_tblJobAllo WHERE JobID = 'J9Z'")
+        Exec("INSERT IGNORE INTO CL_tblJobList (JobID, JobName1) VALUES ('J9Z', 'Xưởng thử')")
+        Exec("UPDATE CL_tblItemList SET ItemGrpID = 'G9Z' WHERE ItemID = '" & Product & "'")
+        Exec("REPLACE INTO MZ_tblJobDefault (JobID, ItemGrpID, Ratio1, Ratio2, Ratio7) VALUES ('J9Z', 'G9Z', 2, 3, 4)")
+        Dim screen = Session.Open("MZJ")
+        Dim day = CDate(CallByName(Session.Find(Of Object)(screen, "AP_PeriodDate1"), "Date2", CallType.Get))
+        Exec("REPLACE INTO GA_tblEntry (MRowID, DocumentDate, TransID) VALUES ('T9ZE', '" & day.ToString("yyyy-MM-dd") & "', 'II')")
+        Exec("REPLACE INTO IM_tblEntryItem (RowID, MRowID, ItemID, JobID, QtyUM1, IsInput) VALUES ('T9ZE1', 'T9ZE', '" & Product & "', 'J9Z', 10, 1)")
+        Dim list = Allocation(screen)
+        Using Session.Answer(DialogResult.OK)
+            Invoke(screen, "btnAuto_MenuItemClick", New Button With {.Tag = "Auto2"}, EventArgs.Empty)
+        End Using
+        Assert.Equal(Product & " 2 3 4", list.ItemList.Rows(0)("ItemID") & " " & String.Join(" ", {"Ratio1", "Ratio2", "Ratio7"}.Select(Function(c) CDec(list.ItemList.Rows(0)(c)).ToString("0.##"))))
+        Session.Press(screen, "btnEdit")
+        list = Allocation(screen, False)
+        list.ItemList.Rows(0)("Ratio1") = 5D
+        Session.Press(screen, "btnSave")
+        list = Allocation(Session.Open("MZJ"))
+        Assert.Equal(5D, CDec(list.ItemList.Rows(0)("Ratio1")))
+    End Sub
+
+    ' MZ92: J9Z's 900 of materials and 300 of overhead go to its two products of 10 units each, materials 2:1 by their ratios, overhead
+    ' evenly; each receipt line takes its product's cost, and the reset takes it back.
+    <Fact>
+    Public Sub RealCost_AllocatesTheCentresCostByRatioAndTheResetClearsIt()
+        Clear()
+        Exec("DELETE FROM MZ_tblJobAllo WHERE JobID = 'J9Z'")
+        Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1) VALUES ('T9ZQ', 'Quần thử')")
+        Exec("REPLACE INTO GA_tblEntry (MRowID, DocumentDate, TransID) VALUES ('T9ZE', '2026-11-10', 'II'), ('T9ZG', '2026-11-05', 'GA')")
+        Exec("DELETE FROM IM_tblEntryItem WHERE MRowID = 'T9ZE'")
+        Exec("INSERT INTO IM_tblEntryItem (RowID, MRowID, ItemID, JobID, QtyUM1, IsInput) VALUES ('T9ZE1', 'T9ZE', '" & Product & "', 'J9Z', 10, 1), ('T9ZE2', 'T9ZE', 'T9ZQ', 'J9Z', 10, 1)")
+        Exec("DELETE FROM GA_tblEntryDetail WHERE MRowID = 'T9ZG'")
+        Exec("INSERT INTO GA_tblEntryDetail (RowID, MRowID, AccountID, Debit, JobID) VALUES ('T9ZG1', 'T9ZG', '6211', 900, 'J9Z'), ('T9ZG2', 'T9ZG', '6271', 300, 'J9Z')")
+        Exec("INSERT INTO MZ_tblJobAllo (Date2, JobID, ItemID, Ratio1) VALUES ('2026-11-30', 'J9Z', '" & Product & "', 2)")
+        Dim para As New JS_ParaFR With {.Date1 = #11/1/2026#, .Date2 = #11/30/2026#, .iData = 1, .BranchID = ""}
+        Using screen As New MZ_frmRealCost
+            Assert.True(screen.RunCalc(para))
+            Assert.Equal({"T9ZE1 750", "T9ZE2 450"}, Rows("SELECT CONCAT(RowID, ' ', ROUND(CostAmt)) FROM IM_tblEntryItem WHERE MRowID = 'T9ZE' ORDER BY RowID"))
+            Assert.True(screen.RunReset(para))
+            JS_Funs.JS_WaitFormClose()
+        End Using
+        Assert.Equal({"0"}, Rows("SELECT CONCAT(ROUND(SUM(CostAmt)), '') FROM IM_tblEntryItem WHERE MRowID = 'T9ZE'"))
+    End Sub
+
+    ' MZ94: J9Z's 900 of materials and 300 of overhead in 2026/10 move to 1541 in one entry; a second run replaces it.
+    <Fact>
+    Public Sub Ending_MovesTheCentresCostsToUnfinishedAndARerunReplacesTheEntry()
+        Exec("DELETE d FROM GA_tblEntryDetail d JOIN GA_tblEntry e ON e.MRowID = d.MRowID WHERE e.SysID = 'MZ94' OR e.MRowID = 'T9ZK'")
+        Exec("DELETE FROM GA_tblEntry WHERE SysID = 'MZ94' OR MRowID = 'T9ZK'")
+        Exec("INSERT INTO GA_tblEntry (MRowID, DocumentDate, TransID) VALUES ('T9ZK', '2026-10-05', 'GA')")
+        Exec("INSERT INTO GA_tblEntryDetail (RowID, MRowID, AccountID, Debit, JobID) VALUES ('T9ZK1', 'T9ZK', '6211', 900, 'J9Z'), ('T9ZK2', 'T9ZK', '6271', 300, 'J9Z'), ('T9ZK3', 'T9ZK', '6421', 50, 'J9Z')")
+        Dim para As New JS_ParaFR With {.PeriodID = "2026/10", .Date2 = #10/31/2026#, .BranchID = "", .AccountID = "1541", .iData = 1}
+        Using screen As New MZ_frmEnding
+            Assert.True(screen.RunCalc(para))
+            Assert.True(screen.RunCalc(para))
+        End Using
+        Assert.Equal({"1541 J9Z 1200 0", "6211 J9Z 0 900", "6271 J9Z 0 300"}, Rows("SELECT CONCAT(d.AccountID, ' ', d.JobID, ' ', ROUND(d.Debit), ' ', ROUND(d.Credit)) " &
+            "FROM GA_tblEntry e JOIN GA_tblEntryDetail d ON d.MRowID = e.MRowID WHERE e.SysID = 'MZ94' ORDER BY d.AccountID"))
+    End Sub
+
+    ' MZ91: the 4 units J9Z turned out cost 4 * (10 + 5 + 2) at MZ12's norm; applied, the receipt line takes it.
+    <Fact>
+    Public Sub NormCost_CostsTheReceiptsAtTheNormAndAppliesIt()
+        Clear()
+        Exec("INSERT INTO MZ_tblInputUnit (MRowID, PeriodID, Memo1) VALUES ('T9ZU', '2026/09', 'T9Z')")
+        Exec("INSERT INTO MZ_tblInputUnitItem (MRowID, ItemID, CostAmt1, CostAmt2, CostAmt7) VALUES ('T9ZU', '" & Product & "', 10, 5, 2)")
+        Exec("REPLACE INTO GA_tblEntry (MRowID, DocumentDate, TransID) VALUES ('T9ZN', '2026-09-10', 'II')")
+        Exec("REPLACE INTO IM_tblEntryItem (RowID, MRowID, ItemID, JobID, QtyUM1, IsInput) VALUES ('T9ZN1', 'T9ZN', '" & Product & "', 'J9Z', 4, 1)")
+        Using screen As New MZ_frmNormCost
+            Assert.True(screen.RunCalc(New JS_ParaFR With {.Date1 = #9/1/2026#, .Date2 = #9/30/2026#, .iData = 1, .IsChecked = True}))
+        End Using
+        Assert.Equal({"40 20 8"}, Rows("SELECT CONCAT(ROUND(CostAmt1), ' ', ROUND(CostAmt2), ' ', ROUND(CostAmt7)) FROM MZ_tblNormCost WHERE ItemID = '" & Product & "' AND Date2 = '2026-09-30'"))
+        Assert.Equal({"68"}, Rows("SELECT CONCAT(ROUND(CostAmt), '') FROM IM_tblEntryItem WHERE RowID = 'T9ZN1'"))
     End Sub
 End Class
