@@ -202,4 +202,64 @@ Public Class YPTests
         Dim rates = Enumerable.Range(0, grid.RowCount).Where(Function(i) CStr(grid.GetRowCellValue(i, "EmpID")) = "YPE1").Select(Function(i) CDec(grid.GetRowCellValue(i, "EmpRate"))).ToList()
         Assert.Equal({1.3D}, rates)
     End Sub
+    ''' <summary>Production order YPMO1 (open) with one line of item YPITEM, 1000 to make; no plan of YPD1 holds anything.</summary>
+    Private Shared Sub Orders()
+        Plant()
+        Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1, UMID1, iItem) VALUES ('YPITEM', 'Sợi thử', 'YKG', 7)")
+        Exec("INSERT IGNORE INTO MM_tblOrder (MRowID, OrderID, OrderDate, TransID) VALUES ('YPTMO', 'YPMO1', CURDATE(), 'MO')")
+        Exec("INSERT IGNORE INTO MM_tblOrderF (RowID, MRowID, FItemID, QtyUM1, QtyUM2) VALUES ('YPTMOF1', 'YPTMO', 'YPITEM', 1000, 2000)")
+        Exec("DELETE s FROM YP_tblDailySche s JOIN YP_tblDailyList d ON d.MRowID = s.MRowID WHERE d.DepartID = 'YPD1'")
+    End Sub
+
+    ''' <summary>Runs a press that opens a modal window of type T, and works that window while it is shown.</summary>
+    Private Shared Sub WhileShown(Of T As Form)(press As Action, work As Action(Of T))
+        Dim failed As Exception = Nothing
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   Dim f = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Modal)
+                                   If f Is Nothing Then Return
+                                   timer.Stop()
+                                   Try
+                                       work(f)
+                                   Catch ex As Exception
+                                       failed = ex
+                                   End Try
+                                   If f.Visible Then f.Close()
+                               End Sub
+        timer.Start()
+        press()
+        timer.Dispose()
+        If failed IsNot Nothing Then Throw failed
+    End Sub
+
+    ' YPYS: the day shift's schedule lists the category's machine; a line of production order YPMO1 is added on it through the
+    ' add window, and the schedule read again shows the item and quantity.
+    <Fact>
+    Public Sub DailySche_AddsAnOrderLineOnTheMachine()
+        Orders()
+        Dim screen = Session.Open("YPYS")
+        Session.Enter(screen, "slkDepartID", "YPD1")
+        Session.Enter(screen, "slkMacCateID", "YPCAT")
+        Session.Enter(screen, "optShift", "1N")
+        Session.Press(screen, "btnAdd")
+        Dim grid = Session.Find(Of GridView)(screen, "dgbItem")
+        Assert.Equal({"YPMAC1", ""}, {CStr(grid.GetRowCellValue(0, "MachineID")), CStr(grid.GetRowCellValue(0, "RowID"))})
+        Dim tabs = Session.Find(Of Control)(screen, "tabGrid")
+        Dim add = tabs.Parent.Controls.OfType(Of FlowLayoutPanel).SelectMany(Function(p) p.Controls.OfType(Of Button)).
+            Single(Function(b) CStr(CType(b.Tag, DevExpress.XtraEditors.Controls.EditorButton).Tag) = "Add")
+        WhileShown(Of YP_frmDailyScheAdd)(Sub() add.PerformClick(),
+            Sub(f)
+                Session.Enter(f, "txtMOID", "YPMO1")
+                Session.Press(f, "btnData")
+                Dim found = Session.Find(Of GridView)(f, "dgbDetail")
+                Assert.Equal(1000D, CDec(found.GetRowCellValue(0, "QtyUM1")))
+                found.GetType().GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(found, {New KeyEventArgs(Keys.Return)})
+                Session.Enter(f, "nudQtyUM1", 300D)
+                Session.Press(f, "btnSave")
+            End Sub)
+        grid = Session.Find(Of GridView)(screen, "dgbItem")
+        Assert.Equal({"YPITEM", "300"}, {CStr(grid.GetRowCellValue(0, "ItemID")), CDec(grid.GetRowCellValue(0, "QtyUM1")).ToString("0")})
+        Assert.Equal(300D, CDec(Value("SELECT s.QtyUM1 FROM YP_tblDailySche s JOIN YP_tblDailyList d ON d.MRowID = s.MRowID " &
+                                      "WHERE d.DepartID = 'YPD1' AND d.TransID = 'YPY' AND s.MachineID = 'YPMAC1' AND s.MOfRowID = 'YPTMOF1'")))
+    End Sub
 End Class

@@ -82,6 +82,7 @@ CALL YP_spRowsGrid('YPVR', N'Lệnh xuất hàng', 0, 'DevDate:3,DevTruckID:10,I
 CALL YP_spRowsGrid('YPI', N'Lịch sản xuất theo ca', 0, 'MachineID,MachineName1,ItemID,ItemName1,UMID1,QtyUM1:0:2,QtyUM2:0:2,Noted1:4,Noted2:4,RowID');
 CALL YP_spRowsGrid('YPB', N'Tồn lệnh sản xuất', 1, 'ItemID,ItemName1,QtyUM1:0:2,QtyUM2:0:2');
 CALL YP_spRowsGrid('YPA', N'Thêm lịch sản xuất', 0, 'MachineID,MachineName1,ItemID,ItemName1,QtyUM1:1,QtyUM2:1,RowID');
+CALL YP_spRowsGrid('YPERR', N'Lịch trùng', 1, 'MachineID,MachineName1,ItemID,ItemName1,Time1,Time2,QtyUM1:0:2');
 CALL YP_spRowsGrid('YPX9', N'Tính lương', 1, 'EmpID,EmpName,SalaAmt:0:2');
 
 DROP PROCEDURE YP_spRowsGrid;
