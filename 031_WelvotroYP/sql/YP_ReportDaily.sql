@@ -1,0 +1,178 @@
+-- YP's daily (31) and period (32) production reports of each line (TransID by the report's name: Yarn YPY, Weave YPW, Coated
+-- YPC, Flexo YPF, Mbrane YPM, Split YPS, Ended YPE, Package YPP, Recycle YPR), from the daily reports' machine lines
+-- (YP_tblDailyWork) and workers (YP_tblDailyEmp) of the days, shift and choice: z<OutputName>_YP_tmp31<Line> (the day's machine
+-- lines; Weave: ...1 the lines, ...2 the workers), z<OutputName>_YP_tmp32<Line>1 (the period's lines) and ...2 (its workers).
+
+DELIMITER //
+
+-- The machine lines of TransID from Date1 to Date2 (ShiftCode '' or '%' every shift) into YP_tmpOut.
+CREATE PROCEDURE YP_spRptWork(IN TransID VARCHAR(10), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(50), IN MacCateID VARCHAR(50),
+    IN ModelID VARCHAR(50), IN ProdLineID VARCHAR(50), IN MachineID VARCHAR(50), IN ShiftCode VARCHAR(10), IN ItemID VARCHAR(50))
+BEGIN
+    DROP TEMPORARY TABLE IF EXISTS YP_tmpOut;
+    CREATE TEMPORARY TABLE YP_tmpOut AS
+    SELECT d.WorkDate, d.ShiftCode, w.ShiftSub, d.DepartID, IFNULL(o.ObjectName1, '') AS DepartName, d.MacCateID, w.MachineID,
+           IFNULL(c.MachineName1, '') AS MachineName1, IFNULL(c.ModelID, '') AS ModelID, IFNULL(c.ProdLineID, '') AS ProdLineID,
+           w.ViewI3ID AS ItemID, IFNULL(i.ItemName1, '') AS ItemName1, w.StepID, w.UMID1, w.UMID2, w.QtyUM1IV, w.QtyUM2IV, w.AdjQty1,
+           w.AdjQty2, w.SalaQty1, w.SalaQty2, w.SpeedMac, w.HourRun, w.HourStop, w.WorkHour, w.Remark
+      FROM YP_tblDailyList d
+      JOIN YP_tblDailyWork w ON w.MRowID = d.MRowID
+      LEFT JOIN EM_tblMachine c ON c.MachineID = w.MachineID
+      LEFT JOIN CL_tblObjectList o ON o.ObjectID = d.DepartID
+      LEFT JOIN CL_tblItemList i ON i.ItemID = w.ViewI3ID
+     WHERE d.TransID = TransID AND d.WorkDate BETWEEN Date1 AND Date2 AND YP_fnPick(DepartID, d.DepartID)
+       AND YP_fnPick(MacCateID, d.MacCateID) AND YP_fnPick(ModelID, IFNULL(c.ModelID, '')) AND YP_fnPick(ProdLineID, IFNULL(c.ProdLineID, ''))
+       AND YP_fnPick(MachineID, w.MachineID) AND YP_fnPick(ShiftCode, d.ShiftCode) AND YP_fnPick(ItemID, w.ViewI3ID)
+     ORDER BY d.WorkDate, w.MachineID, w.ShiftSub, w.ViewI3ID;
+END //
+
+-- The workers of TransID's reports from Date1 to Date2 into YP_tmpOut.
+CREATE PROCEDURE YP_spRptEmp(IN TransID VARCHAR(10), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(50), IN MacCateID VARCHAR(50),
+    IN ProdLineID VARCHAR(50), IN ShiftCode VARCHAR(10))
+BEGIN
+    DROP TEMPORARY TABLE IF EXISTS YP_tmpOut;
+    CREATE TEMPORARY TABLE YP_tmpOut AS
+    SELECT d.WorkDate, d.ShiftCode, e.ShiftSub, d.DepartID, IFNULL(o.ObjectName1, '') AS DepartName, e.ProdLineID, e.MachineID,
+           IFNULL(h.EmpID, '') AS EmpID, IFNULL(h.EmpName, '') AS EmpName, e.KindID, e.StepID, e.SalaHour
+      FROM YP_tblDailyList d
+      JOIN YP_tblDailyEmp e ON e.MRowID = d.MRowID
+      LEFT JOIN HR_tblEmpList h ON h.EmpRowID = e.EmpRowID
+      LEFT JOIN CL_tblObjectList o ON o.ObjectID = d.DepartID
+     WHERE d.TransID = TransID AND d.WorkDate BETWEEN Date1 AND Date2 AND YP_fnPick(DepartID, d.DepartID)
+       AND YP_fnPick(MacCateID, d.MacCateID) AND YP_fnPick(ProdLineID, e.ProdLineID) AND YP_fnPick(ShiftCode, d.ShiftCode)
+     ORDER BY d.WorkDate, e.ProdLineID, e.ShiftSub, h.EmpID;
+END //
+
+CREATE PROCEDURE YP_rpt31Yarn(IN SessionID VARCHAR(50), IN WorkDate DATE, IN DepartID VARCHAR(50), IN MacCateID VARCHAR(50), IN ModelID VARCHAR(50), IN ProdLineID VARCHAR(50), IN MachineID VARCHAR(50), IN ShiftCode VARCHAR(10), IN ItemID VARCHAR(50), IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
+BEGIN
+    CALL YP_spRptWork('YPY', WorkDate, WorkDate, DepartID, MacCateID, ModelID, ProdLineID, MachineID, ShiftCode, ItemID);
+    CALL YP_spOut(OutputName, 'tmp31Yarn', IsReturn);
+END //
+
+CREATE PROCEDURE YP_rpt32Yarn(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(50), IN MacCateID VARCHAR(50), IN ModelID VARCHAR(50), IN ProdLineID VARCHAR(50), IN MachineID VARCHAR(50), IN ShiftCode VARCHAR(10), IN ItemID VARCHAR(50), IN OutputName VARCHAR(100))
+BEGIN
+    CALL YP_spRptEmp('YPY', Date1, Date2, DepartID, MacCateID, ProdLineID, ShiftCode);
+    CALL YP_spOut(OutputName, 'tmp32Yarn2', 0);
+    CALL YP_spRptWork('YPY', Date1, Date2, DepartID, MacCateID, ModelID, ProdLineID, MachineID, ShiftCode, ItemID);
+    CALL YP_spOut(OutputName, 'tmp32Yarn1', 0);
+END //
+
+CREATE PROCEDURE YP_rpt31Weave(IN SessionID VARCHAR(50), IN WorkDate DATE, IN DepartID VARCHAR(50), IN MacCateID VARCHAR(50), IN ModelID VARCHAR(50), IN ProdLineID VARCHAR(50), IN MachineID VARCHAR(50), IN ShiftCode VARCHAR(10), IN ItemID VARCHAR(50), IN iFilter TINYINT UNSIGNED, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
+BEGIN
+    CALL YP_spRptWork('YPW', WorkDate, WorkDate, DepartID, MacCateID, ModelID, ProdLineID, MachineID, ShiftCode, ItemID);
+    CALL YP_spOut(OutputName, 'tmp31Weave1', IsReturn);
+    CALL YP_spRptEmp('YPW', WorkDate, WorkDate, DepartID, MacCateID, ProdLineID, ShiftCode);
+    CALL YP_spOut(OutputName, 'tmp31Weave2', 0);
+END //
+
+CREATE PROCEDURE YP_rpt32Weave(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(50), IN MacCateID VARCHAR(50), IN ModelID VARCHAR(50), IN ProdLineID VARCHAR(50), IN MachineID VARCHAR(50), IN ShiftCode VARCHAR(10), IN ItemID VARCHAR(50), IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
+BEGIN
+    CALL YP_spRptEmp('YPW', Date1, Date2, DepartID, MacCateID, ProdLineID, ShiftCode);
+    CALL YP_spOut(OutputName, 'tmp32Weave2', 0);
+    CALL YP_spRptWork('YPW', Date1, Date2, DepartID, MacCateID, ModelID, ProdLineID, MachineID, ShiftCode, ItemID);
+    CALL YP_spOut(OutputName, 'tmp32Weave1', IsReturn);
+END //
+
+CREATE PROCEDURE YP_rpt31Coated(IN SessionID VARCHAR(50), IN WorkDate DATE, IN DepartID VARCHAR(50), IN MacCateID VARCHAR(50), IN ModelID VARCHAR(50), IN ProdLineID VARCHAR(50), IN MachineID VARCHAR(50), IN ShiftCode VARCHAR(10), IN ItemID VARCHAR(50), IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
+BEGIN
+    CALL YP_spRptWork('YPC', WorkDate, WorkDate, DepartID, MacCateID, ModelID, ProdLineID, MachineID, ShiftCode, ItemID);
+    CALL YP_spOut(OutputName, 'tmp31Coated', IsReturn);
+END //
+
+CREATE PROCEDURE YP_rpt32Coated(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(50), IN MacCateID VARCHAR(50), IN ModelID VARCHAR(50), IN ProdLineID VARCHAR(50), IN MachineID VARCHAR(50), IN ShiftCode VARCHAR(10), IN ItemID VARCHAR(50), IN OutputName VARCHAR(100))
+BEGIN
+    CALL YP_spRptEmp('YPC', Date1, Date2, DepartID, MacCateID, ProdLineID, ShiftCode);
+    CALL YP_spOut(OutputName, 'tmp32Coated2', 0);
+    CALL YP_spRptWork('YPC', Date1, Date2, DepartID, MacCateID, ModelID, ProdLineID, MachineID, ShiftCode, ItemID);
+    CALL YP_spOut(OutputName, 'tmp32Coated1', 0);
+END //
+
+CREATE PROCEDURE YP_rpt31Flexo(IN SessionID VARCHAR(50), IN WorkDate DATE, IN DepartID VARCHAR(50), IN MacCateID VARCHAR(50), IN ModelID VARCHAR(50), IN ProdLineID VARCHAR(50), IN MachineID VARCHAR(50), IN ShiftCode VARCHAR(10), IN ItemID VARCHAR(50), IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
+BEGIN
+    CALL YP_spRptWork('YPF', WorkDate, WorkDate, DepartID, MacCateID, ModelID, ProdLineID, MachineID, ShiftCode, ItemID);
+    CALL YP_spOut(OutputName, 'tmp31Flexo', IsReturn);
+END //
+
+CREATE PROCEDURE YP_rpt32Flexo(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(50), IN MacCateID VARCHAR(50), IN ModelID VARCHAR(50), IN ProdLineID VARCHAR(50), IN MachineID VARCHAR(50), IN ShiftCode VARCHAR(10), IN ItemID VARCHAR(50), IN OutputName VARCHAR(100))
+BEGIN
+    CALL YP_spRptWork('YPF', Date1, Date2, DepartID, MacCateID, ModelID, ProdLineID, MachineID, ShiftCode, ItemID);
+    CALL YP_spOut(OutputName, 'tmp32Flexo', 0);
+    CALL YP_spRptEmp('YPF', Date1, Date2, DepartID, MacCateID, ProdLineID, ShiftCode);
+    CALL YP_spOut(OutputName, 'tmp32Flexo2', 0);
+    CALL YP_spRptWork('YPF', Date1, Date2, DepartID, MacCateID, ModelID, ProdLineID, MachineID, ShiftCode, ItemID);
+    CALL YP_spOut(OutputName, 'tmp32Flexo1', 0);
+END //
+
+CREATE PROCEDURE YP_rpt31Mbrane(IN SessionID VARCHAR(50), IN WorkDate DATE, IN DepartID VARCHAR(50), IN MacCateID VARCHAR(50), IN ModelID VARCHAR(50), IN ProdLineID VARCHAR(50), IN MachineID VARCHAR(50), IN ShiftCode VARCHAR(10), IN ItemID VARCHAR(50), IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
+BEGIN
+    CALL YP_spRptWork('YPM', WorkDate, WorkDate, DepartID, MacCateID, ModelID, ProdLineID, MachineID, ShiftCode, ItemID);
+    CALL YP_spOut(OutputName, 'tmp31Mbrane', IsReturn);
+END //
+
+CREATE PROCEDURE YP_rpt32Mbrane(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(50), IN MacCateID VARCHAR(50), IN ModelID VARCHAR(50), IN ProdLineID VARCHAR(50), IN MachineID VARCHAR(50), IN ShiftCode VARCHAR(10), IN ItemID VARCHAR(50), IN OutputName VARCHAR(100))
+BEGIN
+    CALL YP_spRptEmp('YPM', Date1, Date2, DepartID, MacCateID, ProdLineID, ShiftCode);
+    CALL YP_spOut(OutputName, 'tmp32Mbrane2', 0);
+    CALL YP_spRptWork('YPM', Date1, Date2, DepartID, MacCateID, ModelID, ProdLineID, MachineID, ShiftCode, ItemID);
+    CALL YP_spOut(OutputName, 'tmp32Mbrane1', 0);
+END //
+
+CREATE PROCEDURE YP_rpt31Split(IN SessionID VARCHAR(50), IN WorkDate DATE, IN DepartID VARCHAR(50), IN MacCateID VARCHAR(50), IN ModelID VARCHAR(50), IN ProdLineID VARCHAR(50), IN MachineID VARCHAR(50), IN ShiftCode VARCHAR(10), IN ItemID VARCHAR(50), IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
+BEGIN
+    CALL YP_spRptWork('YPS', WorkDate, WorkDate, DepartID, MacCateID, ModelID, ProdLineID, MachineID, ShiftCode, ItemID);
+    CALL YP_spOut(OutputName, 'tmp31Split', IsReturn);
+END //
+
+CREATE PROCEDURE YP_rpt32Split(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(50), IN MacCateID VARCHAR(50), IN ModelID VARCHAR(50), IN ProdLineID VARCHAR(50), IN MachineID VARCHAR(50), IN ShiftCode VARCHAR(10), IN ItemID VARCHAR(50), IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
+BEGIN
+    CALL YP_spRptEmp('YPS', Date1, Date2, DepartID, MacCateID, ProdLineID, ShiftCode);
+    CALL YP_spOut(OutputName, 'tmp32Split2', 0);
+    CALL YP_spRptWork('YPS', Date1, Date2, DepartID, MacCateID, ModelID, ProdLineID, MachineID, ShiftCode, ItemID);
+    CALL YP_spOut(OutputName, 'tmp32Split1', IsReturn);
+END //
+
+CREATE PROCEDURE YP_rpt31Ended(IN SessionID VARCHAR(50), IN WorkDate DATE, IN DepartID VARCHAR(50), IN MacCateID VARCHAR(50), IN ModelID VARCHAR(50), IN ProdLineID VARCHAR(50), IN MachineID VARCHAR(50), IN ShiftCode VARCHAR(10), IN ItemID VARCHAR(50), IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
+BEGIN
+    CALL YP_spRptWork('YPE', WorkDate, WorkDate, DepartID, MacCateID, ModelID, ProdLineID, MachineID, ShiftCode, ItemID);
+    CALL YP_spOut(OutputName, 'tmp31Ended', IsReturn);
+END //
+
+CREATE PROCEDURE YP_rpt32Ended(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(50), IN MacCateID VARCHAR(50), IN ModelID VARCHAR(50), IN ProdLineID VARCHAR(50), IN MachineID VARCHAR(50), IN ShiftCode VARCHAR(10), IN ItemID VARCHAR(50), IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
+BEGIN
+    CALL YP_spRptEmp('YPE', Date1, Date2, DepartID, MacCateID, ProdLineID, ShiftCode);
+    CALL YP_spOut(OutputName, 'tmp32Ended2', 0);
+    CALL YP_spRptWork('YPE', Date1, Date2, DepartID, MacCateID, ModelID, ProdLineID, MachineID, ShiftCode, ItemID);
+    CALL YP_spOut(OutputName, 'tmp32Ended1', IsReturn);
+END //
+
+CREATE PROCEDURE YP_rpt31Package(IN SessionID VARCHAR(50), IN WorkDate DATE, IN DepartID VARCHAR(50), IN MacCateID VARCHAR(50), IN ModelID VARCHAR(50), IN ProdLineID VARCHAR(50), IN MachineID VARCHAR(50), IN SOID VARCHAR(50), IN ShiftCode VARCHAR(10), IN ItemID VARCHAR(50), IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
+BEGIN
+    CALL YP_spRptWork('YPP', WorkDate, WorkDate, DepartID, MacCateID, ModelID, ProdLineID, MachineID, ShiftCode, ItemID);
+    CALL YP_spOut(OutputName, 'tmp31Package', IsReturn);
+END //
+
+CREATE PROCEDURE YP_rpt32Package(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(50), IN MacCateID VARCHAR(50), IN ModelID VARCHAR(50), IN ProdLineID VARCHAR(50), IN MachineID VARCHAR(50), IN ShiftCode VARCHAR(10), IN ItemID VARCHAR(50), IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
+BEGIN
+    CALL YP_spRptEmp('YPP', Date1, Date2, DepartID, MacCateID, ProdLineID, ShiftCode);
+    CALL YP_spOut(OutputName, 'tmp32Package2', 0);
+    CALL YP_spRptWork('YPP', Date1, Date2, DepartID, MacCateID, ModelID, ProdLineID, MachineID, ShiftCode, ItemID);
+    CALL YP_spOut(OutputName, 'tmp32Package1', IsReturn);
+END //
+
+CREATE PROCEDURE YP_rpt31Recycle(IN SessionID VARCHAR(50), IN WorkDate DATE, IN DepartID VARCHAR(50), IN MacCateID VARCHAR(50), IN ModelID VARCHAR(50), IN ProdLineID VARCHAR(50), IN MachineID VARCHAR(50), IN ShiftCode VARCHAR(10), IN ItemID VARCHAR(50), IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
+BEGIN
+    CALL YP_spRptWork('YPR', WorkDate, WorkDate, DepartID, MacCateID, ModelID, ProdLineID, MachineID, ShiftCode, ItemID);
+    CALL YP_spOut(OutputName, 'tmp31Recycle', IsReturn);
+END //
+
+CREATE PROCEDURE YP_rpt32Recycle(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(50), IN MacCateID VARCHAR(50), IN ModelID VARCHAR(50), IN ProdLineID VARCHAR(50), IN MachineID VARCHAR(50), IN ShiftCode VARCHAR(10), IN ItemID VARCHAR(50), IN OutputName VARCHAR(100))
+BEGIN
+    CALL YP_spRptWork('YPR', Date1, Date2, DepartID, MacCateID, ModelID, ProdLineID, MachineID, ShiftCode, ItemID);
+    CALL YP_spOut(OutputName, 'tmp32Recycle', 0);
+    CALL YP_spRptEmp('YPR', Date1, Date2, DepartID, MacCateID, ProdLineID, ShiftCode);
+    CALL YP_spOut(OutputName, 'tmp32Recycle2', 0);
+    CALL YP_spRptWork('YPR', Date1, Date2, DepartID, MacCateID, ModelID, ProdLineID, MachineID, ShiftCode, ItemID);
+    CALL YP_spOut(OutputName, 'tmp32Recycle1', 0);
+END //
+
+DELIMITER ;
