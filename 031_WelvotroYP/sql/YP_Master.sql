@@ -10,7 +10,7 @@ CREATE TABLE YP_tblWageCalc (
     TransID   VARCHAR(10)   NOT NULL,
     Date1     DATE          NOT NULL,
     Date2     DATE          NOT NULL,
-    iFunc     TINYINT       NOT NULL DEFAULT 0,
+    iFunc     TINYINT UNSIGNED NOT NULL DEFAULT 0,
     WorkDate  DATE          NOT NULL,
     ShiftSub  VARCHAR(5)    NOT NULL DEFAULT '',
     DRowID    VARCHAR(40)   NOT NULL DEFAULT '',
