@@ -202,13 +202,13 @@ Public Class YPTests
         Dim rates = Enumerable.Range(0, grid.RowCount).Where(Function(i) CStr(grid.GetRowCellValue(i, "EmpID")) = "YPE1").Select(Function(i) CDec(grid.GetRowCellValue(i, "EmpRate"))).ToList()
         Assert.Equal({1.3D}, rates)
     End Sub
-    ''' <summary>Production order YPMO1 (open) with one line of item YPITEM, 1000 to make; no plan of YPD1 holds anything.</summary>
+    ''' <summary>Production order YPMO1 (open) with one line of item YPITEM, 1000 to make; no plan holds a line of machine YPMAC1.</summary>
     Private Shared Sub Orders()
         Plant()
         Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1, UMID1, iItem) VALUES ('YPITEM', 'Sợi thử', 'YKG', 7)")
         Exec("INSERT IGNORE INTO MM_tblOrder (MRowID, OrderID, OrderDate, TransID) VALUES ('YPTMO', 'YPMO1', CURDATE(), 'MO')")
         Exec("INSERT IGNORE INTO MM_tblOrderF (RowID, MRowID, FItemID, QtyUM1, QtyUM2) VALUES ('YPTMOF1', 'YPTMO', 'YPITEM', 1000, 2000)")
-        Exec("DELETE s FROM YP_tblDailySche s JOIN YP_tblDailyList d ON d.MRowID = s.MRowID WHERE d.DepartID = 'YPD1'")
+        Exec("DELETE FROM YP_tblDailySche WHERE MachineID = 'YPMAC1'")
     End Sub
 
     ''' <summary>Runs a press that opens a modal window of type T, and works that window while it is shown.</summary>
@@ -261,5 +261,33 @@ Public Class YPTests
         Assert.Equal({"YPITEM", "300"}, {CStr(grid.GetRowCellValue(0, "ItemID")), CDec(grid.GetRowCellValue(0, "QtyUM1")).ToString("0")})
         Assert.Equal(300D, CDec(Value("SELECT s.QtyUM1 FROM YP_tblDailySche s JOIN YP_tblDailyList d ON d.MRowID = s.MRowID " &
                                       "WHERE d.DepartID = 'YPD1' AND d.TransID = 'YPY' AND s.MachineID = 'YPMAC1' AND s.MOfRowID = 'YPTMOF1'")))
+    End Sub
+    ' The add window's capacity: the category's daily quantity (YPZC) over the hours of the line's span.
+    <Fact>
+    Public Sub DailySche_CapacityIsTheDailyQuantityOverTheHours()
+        Orders()
+        Exec("DELETE FROM YP_tblCapacity WHERE CodeID = 'YPCAT'")
+        Exec("INSERT INTO YP_tblCapacity (TransID, CodeID, DailyQty1) VALUES ('YPZ', 'YPCAT', 480)")
+        Dim plan As New YP_clsDailySche
+        Dim row = New DataTable().Columns.Add("MachineID").Table.Columns.Add("FItemID").Table.Columns.Add("Time1", GetType(Date)).Table.Columns.Add("Time2", GetType(Date)).Table.NewRow()
+        row.ItemArray = {"YPMAC1", "YPITEM", #1/2/2026 6:00:00 AM#, #1/2/2026 12:00:00 PM#}
+        Assert.Equal(120D, plan.ItemCapa(row))
+        Exec("DELETE FROM YP_tblCapacity WHERE CodeID = 'YPCAT'")
+    End Sub
+
+    ' Copy fills an empty plan with the lines of the latest earlier plan of the same line, moved by the time between the shifts'
+    ' starts (yesterday's day shift at 06:00 to today's night shift at 18:00).
+    <Fact>
+    Public Sub DailySche_CopyMovesTheLatestEarlierPlanToTheShift()
+        Orders()
+        Exec("DELETE FROM YP_tblDailyList WHERE DepartID = 'YPD1' AND TransID = 'YPY'")
+        Exec("INSERT INTO YP_tblDailyList (MRowID, TransID, DepartID, MacCateID, WorkDate, ShiftCode) VALUES " &
+             "('YPTCA', 'YPY', 'YPD1', 'YPCAT', DATE_SUB(CURDATE(), INTERVAL 1 DAY), '1N'), ('YPTCB', 'YPY', 'YPD1', 'YPCAT', CURDATE(), '2D')")
+        Exec("INSERT INTO YP_tblDailySche (RowID, MRowID, MachineID, MOfRowID, Time1, Time2, QtyUM1) VALUES " &
+             "('YPTCA1', 'YPTCA', 'YPMAC1', 'YPTMOF1', TIMESTAMPADD(HOUR, -18, CURDATE()), TIMESTAMPADD(HOUR, -14, CURDATE()), 40)")
+        Dim plan As New YP_clsDailySche
+        plan.Daily.MRowID = "YPTCB"
+        Assert.True(plan.ListCopy())
+        Assert.Equal(Today.AddHours(18), CDate(Value("SELECT Time1 FROM YP_tblDailySche WHERE MRowID = 'YPTCB' AND QtyUM1 = 40")))
     End Sub
 End Class
