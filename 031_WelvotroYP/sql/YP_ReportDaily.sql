@@ -1,7 +1,7 @@
 -- YP's daily (31) and period (32) production reports of each line (TransID by the report's name: Yarn YPY, Weave YPW, Coated
 -- YPC, Flexo YPF, Mbrane YPM, Split YPS, Ended YPE, Package YPP, Recycle YPR), from the daily reports' machine lines
 -- (YP_tblDailyWork) and workers (YP_tblDailyEmp) of the days, shift and choice: z<OutputName>_YP_tmp31<Line> (the day's machine
--- lines; Weave: ...1 the lines, ...2 the workers), z<OutputName>_YP_tmp32<Line>1 (the period's lines) and ...2 (its workers).
+-- lines; Weave: ...1 the lines, ...2 the workers; TransID '' every line), z<OutputName>_YP_tmp32<Line>1 (the period's lines) and ...2 (its workers).
 
 DELIMITER //
 
@@ -20,7 +20,7 @@ BEGIN
       LEFT JOIN EM_tblMachine c ON c.MachineID = w.MachineID
       LEFT JOIN CL_tblObjectList o ON o.ObjectID = d.DepartID
       LEFT JOIN CL_tblItemList i ON i.ItemID = w.ViewI3ID
-     WHERE d.TransID = TransID AND d.WorkDate BETWEEN Date1 AND Date2 AND YP_fnPick(DepartID, d.DepartID)
+     WHERE YP_fnPick(TransID, d.TransID) AND d.WorkDate BETWEEN Date1 AND Date2 AND YP_fnPick(DepartID, d.DepartID)
        AND YP_fnPick(MacCateID, d.MacCateID) AND YP_fnPick(ModelID, IFNULL(c.ModelID, '')) AND YP_fnPick(ProdLineID, IFNULL(c.ProdLineID, ''))
        AND YP_fnPick(MachineID, w.MachineID) AND YP_fnPick(ShiftCode, d.ShiftCode) AND YP_fnPick(ItemID, w.ViewI3ID)
      ORDER BY d.WorkDate, w.MachineID, w.ShiftSub, w.ViewI3ID;
@@ -38,7 +38,7 @@ BEGIN
       JOIN YP_tblDailyEmp e ON e.MRowID = d.MRowID
       LEFT JOIN HR_tblEmpList h ON h.EmpRowID = e.EmpRowID
       LEFT JOIN CL_tblObjectList o ON o.ObjectID = d.DepartID
-     WHERE d.TransID = TransID AND d.WorkDate BETWEEN Date1 AND Date2 AND YP_fnPick(DepartID, d.DepartID)
+     WHERE YP_fnPick(TransID, d.TransID) AND d.WorkDate BETWEEN Date1 AND Date2 AND YP_fnPick(DepartID, d.DepartID)
        AND YP_fnPick(MacCateID, d.MacCateID) AND YP_fnPick(ProdLineID, e.ProdLineID) AND YP_fnPick(ShiftCode, d.ShiftCode)
      ORDER BY d.WorkDate, e.ProdLineID, e.ShiftSub, h.EmpID;
 END //

@@ -22,7 +22,7 @@ BEGIN
       LEFT JOIN CL_tblObjectList o ON o.ObjectID = d.DepartID
       LEFT JOIN CL_tblItemList i ON i.ItemID = w.ViewI3ID
       LEFT JOIN HR_tblEmpList h ON h.EmpRowID = c.EmpRowID
-     WHERE c.TransID = TransID AND c.WorkDate BETWEEN Date1 AND Date2 AND YP_fnPick(DepartID, IFNULL(d.DepartID, ''))
+     WHERE YP_fnPick(TransID, c.TransID) AND c.WorkDate BETWEEN Date1 AND Date2 AND YP_fnPick(DepartID, IFNULL(d.DepartID, ''))
        AND YP_fnPick(ProdLineID, IFNULL(m.ProdLineID, '')) AND YP_fnPick(EmpID, IFNULL(h.EmpID, ''))
      ORDER BY c.WorkDate, h.EmpID, c.MachineID;
 END //
