@@ -59,3 +59,31 @@ BEGIN
 END //
 
 DELIMITER ;
+
+DELIMITER //
+
+-- The trucks' deliveries (YPV41): the delivery orders' lines due from Date1 to Date2, of the vouchers (TransIV), customers, trucks'
+-- owners and trucks picked; IsMdd: those with a trip number alone.
+CREATE PROCEDURE YP_rpt41Truck(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN TransID VARCHAR(10), IN ObjectID VARCHAR(50),
+    IN ObjTruckID VARCHAR(50), IN TruckID VARCHAR(50), IN IsMdd BOOLEAN, IN OutputName VARCHAR(100))
+BEGIN
+    DROP TEMPORARY TABLE IF EXISTS YP_tmpOut;
+    CREATE TEMPORARY TABLE YP_tmpOut AS
+    SELECT q.DevDate, q.DevTruckID, q.DevShipNo, q.TransIV, e.DocumentID AS EntryID, e.DocumentDate, e.ObjectID,
+           IFNULL(o.ObjectName1, '') AS ObjectName1, i.ItemID, IFNULL(t.ItemName1, '') AS ItemName1, i.QtyUM1, i.QtyUM2,
+           IM_fnQtyRS(i.RowID) AS QtyUM1RS, q.DevAddr, i.Remark1
+      FROM GA_tblEntry e
+      JOIN IM_tblRequire q ON q.MRowID = e.MRowID
+      JOIN IM_tblRequireItem i ON i.MRowID = e.MRowID
+      LEFT JOIN CL_tblObjectList o ON o.ObjectID = e.ObjectID
+      LEFT JOIN CL_tblItemList t ON t.ItemID = i.ItemID
+     WHERE IFNULL(q.DevDate, e.DocumentDate) BETWEEN Date1 AND Date2 AND YP_fnIn(SessionID, 'ADT', q.TransIV, TransID)
+       AND YP_fnIn(SessionID, 'CLO', e.ObjectID, ObjectID) AND YP_fnIn(SessionID, 'CLT', q.DevTruckID, TruckID)
+       AND (IFNULL(ObjTruckID, '') IN ('', '%') OR EXISTS (SELECT 1 FROM CL_tblTruckList k WHERE k.TruckID = q.DevTruckID
+                                                            AND YP_fnIn(SessionID, 'CLOT', k.ObjectID, ObjTruckID)))
+       AND (IFNULL(IsMdd, 0) = 0 OR q.DevShipNo <> '')
+     ORDER BY q.DevDate, q.DevTruckID, q.DevShipNo, e.DocumentID;
+    CALL YP_spOut(OutputName, 'tmp41Truck1', 0);
+END //
+
+DELIMITER ;
