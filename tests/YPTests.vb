@@ -290,4 +290,26 @@ Public Class YPTests
         Assert.True(plan.ListCopy())
         Assert.Equal(Today.AddHours(18), CDate(Value("SELECT Time1 FROM YP_tblDailySche WHERE MRowID = 'YPTCB' AND QtyUM1 = 40")))
     End Sub
+    ' YPVR: the delivery orders list the requisition's line due today; its trip number is saved on the requisition and shown again.
+    <Fact>
+    Public Sub DeliveryRequire_SavesTheTripOfTheRequisition()
+        Orders()
+        Exec("DELETE FROM IM_tblRequireItem WHERE MRowID = 'YPTRQ'")
+        Exec("DELETE FROM IM_tblRequire WHERE MRowID = 'YPTRQ'")
+        Exec("DELETE FROM GA_tblEntry WHERE MRowID = 'YPTRQ'")
+        Exec("INSERT INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, TransID) VALUES ('YPTRQ', 'YPRQ1', CURDATE(), 'IS')")
+        Exec("INSERT INTO IM_tblRequire (MRowID, TransIV, DevDate) VALUES ('YPTRQ', 'SI', CURDATE())")
+        Exec("INSERT INTO IM_tblRequireItem (RowID, MRowID, ItemID, QtyUM1) VALUES ('YPTRQI', 'YPTRQ', 'YPITEM', 50)")
+        Dim screen = Session.Open("YPVR")
+        Session.Press(Session.Find(Of Control)(screen, "JS_PrintBar1"), "btnPrint")
+        Session.Press(screen, "btnEdit")
+        Dim grid = Session.Find(Of GridView)(screen, "dgbItem")
+        Dim row = Enumerable.Range(0, grid.RowCount).Single(Function(i) CStr(grid.GetRowCellValue(i, "EntryID")) = "YPRQ1")
+        grid.SetRowCellValue(row, "DevShipNo", "3")
+        Session.Press(screen, "btnSave")
+        Assert.Equal("3", CStr(Value("SELECT DevShipNo FROM IM_tblRequire WHERE MRowID = 'YPTRQ'")))
+        grid = Session.Find(Of GridView)(screen, "dgbItem")
+        row = Enumerable.Range(0, grid.RowCount).Single(Function(i) CStr(grid.GetRowCellValue(i, "EntryID")) = "YPRQ1")
+        Assert.Equal("3", CStr(grid.GetRowCellValue(row, "DevShipNo")))
+    End Sub
 End Class
