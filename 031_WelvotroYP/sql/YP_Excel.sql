@@ -151,4 +151,51 @@ BEGIN
     DROP TEMPORARY TABLE YP_tmpSheet;
 END //
 
+-- The whole sheets of the list screens (their ListExcel): each distinct header of the sheet becomes a new sheet of the table
+-- with the lines under it. YP_tmpWageRate (TransID, DepartID, ApplyDate, Memo1, ModelID, ProdLineID, MachineID, KindID, MacEmp,
+-- EmpID, EmpRate); YP_tmpWagePrice (TransID, ApplyDate, Memo1, ModelID, ProdLineID, MachineID, KindID, ItemID, StepID, UMID,
+-- PriceStd); YP_tmpItemSheet (MenuID, DepartID, WorkDate, ShiftSub, Memo1, ModelID, MachineID, ItemID, StepID, SalaQty, SalaHour).
+CREATE PROCEDURE YP_spWageRate_Excel(IN OutputName VARCHAR(100))
+BEGIN
+    CALL YP_spSheetGet(OutputName, 'YP_tmpWageRate');
+    ALTER TABLE YP_tmpSheet ADD MRowID VARCHAR(20) NULL;
+    UPDATE YP_tmpSheet t SET t.MRowID = LEFT(CONCAT(DATE_FORMAT(NOW(), '%y%m%d%H%i'), MD5(CONCAT_WS('|', t.TransID, t.DepartID, t.ApplyDate, t.Memo1))), 20);
+    INSERT INTO YP_tblWageRate (MRowID, TransID, DepartID, ApplyDate, Memo1)
+    SELECT t.MRowID, MAX(t.TransID), MAX(IFNULL(t.DepartID, '')), MAX(t.ApplyDate), MAX(IFNULL(t.Memo1, '')) FROM YP_tmpSheet t GROUP BY t.MRowID;
+    INSERT INTO YP_tblWageRateDetail (RowID, MRowID, ModelID, ProdLineID, MachineID, KindID, MacEmp, EmpRowID, EmpRate)
+    SELECT REPLACE(UUID(), '-', ''), t.MRowID, IFNULL(t.ModelID, ''), IFNULL(t.ProdLineID, ''), IFNULL(t.MachineID, ''), IFNULL(t.KindID, ''),
+           IFNULL(t.MacEmp, 0), IFNULL(h.EmpRowID, ''), IFNULL(t.EmpRate, 0)
+      FROM YP_tmpSheet t LEFT JOIN HR_tblEmpList h ON h.EmpID = t.EmpID;
+    DROP TEMPORARY TABLE YP_tmpSheet;
+END //
+
+CREATE PROCEDURE YP_spWagePrice_Excel(IN OutputName VARCHAR(100))
+BEGIN
+    CALL YP_spSheetGet(OutputName, 'YP_tmpWagePrice');
+    ALTER TABLE YP_tmpSheet ADD MRowID VARCHAR(20) NULL;
+    UPDATE YP_tmpSheet t SET t.MRowID = LEFT(CONCAT(DATE_FORMAT(NOW(), '%y%m%d%H%i'), MD5(CONCAT_WS('|', t.TransID, t.ApplyDate, t.Memo1))), 20);
+    INSERT INTO YP_tblWagePrice (MRowID, TransID, ApplyDate, Memo1)
+    SELECT t.MRowID, MAX(t.TransID), MAX(t.ApplyDate), MAX(IFNULL(t.Memo1, '')) FROM YP_tmpSheet t GROUP BY t.MRowID;
+    INSERT INTO YP_tblWagePriceItem (RowID, MRowID, ModelID, ProdLineID, MachineID, KindID, ItemID, StepID, UMID, PriceStd)
+    SELECT REPLACE(UUID(), '-', ''), t.MRowID, IFNULL(t.ModelID, ''), IFNULL(t.ProdLineID, ''), IFNULL(t.MachineID, ''), IFNULL(t.KindID, ''),
+           IFNULL(t.ItemID, ''), IFNULL(t.StepID, ''), IFNULL(t.UMID, ''), IFNULL(t.PriceStd, 0)
+      FROM YP_tmpSheet t;
+    DROP TEMPORARY TABLE YP_tmpSheet;
+END //
+
+CREATE PROCEDURE YP_spItemSheet_Excel(IN OutputName VARCHAR(100))
+BEGIN
+    CALL YP_spSheetGet(OutputName, 'YP_tmpItemSheet');
+    ALTER TABLE YP_tmpSheet ADD MRowID VARCHAR(20) NULL;
+    UPDATE YP_tmpSheet t SET t.MRowID = LEFT(CONCAT(DATE_FORMAT(NOW(), '%y%m%d%H%i'), MD5(CONCAT_WS('|', t.MenuID, t.DepartID, t.WorkDate, t.ShiftSub, t.Memo1))), 20);
+    INSERT INTO YP_tblItemSheet (MRowID, MenuID, DepartID, WorkDate, ShiftSub, Memo1)
+    SELECT t.MRowID, MAX(t.MenuID), MAX(IFNULL(t.DepartID, '')), MAX(t.WorkDate), MAX(IFNULL(t.ShiftSub, '')), MAX(IFNULL(t.Memo1, ''))
+      FROM YP_tmpSheet t GROUP BY t.MRowID;
+    INSERT INTO YP_tblItemSheetDetail (RowID, MRowID, ModelID, MachineID, ItemID, StepID, SalaQty, SalaHour)
+    SELECT REPLACE(UUID(), '-', ''), t.MRowID, IFNULL(t.ModelID, ''), IFNULL(t.MachineID, ''), IFNULL(t.ItemID, ''), IFNULL(t.StepID, ''),
+           IFNULL(t.SalaQty, 0), IFNULL(t.SalaHour, 0)
+      FROM YP_tmpSheet t;
+    DROP TEMPORARY TABLE YP_tmpSheet;
+END //
+
 DELIMITER ;
