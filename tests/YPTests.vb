@@ -202,4 +202,114 @@ Public Class YPTests
         Dim rates = Enumerable.Range(0, grid.RowCount).Where(Function(i) CStr(grid.GetRowCellValue(i, "EmpID")) = "YPE1").Select(Function(i) CDec(grid.GetRowCellValue(i, "EmpRate"))).ToList()
         Assert.Equal({1.3D}, rates)
     End Sub
+    ''' <summary>Production order YPMO1 (open) with one line of item YPITEM, 1000 to make; no plan holds a line of machine YPMAC1.</summary>
+    Private Shared Sub Orders()
+        Plant()
+        Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1, UMID1, iItem) VALUES ('YPITEM', 'Sợi thử', 'YKG', 7)")
+        Exec("INSERT IGNORE INTO MM_tblOrder (MRowID, OrderID, OrderDate, TransID) VALUES ('YPTMO', 'YPMO1', CURDATE(), 'MO')")
+        Exec("INSERT IGNORE INTO MM_tblOrderF (RowID, MRowID, FItemID, QtyUM1, QtyUM2) VALUES ('YPTMOF1', 'YPTMO', 'YPITEM', 1000, 2000)")
+        Exec("DELETE FROM YP_tblDailySche WHERE MachineID = 'YPMAC1'")
+    End Sub
+
+    ''' <summary>Runs a press that opens a modal window of type T, and works that window while it is shown.</summary>
+    Private Shared Sub WhileShown(Of T As Form)(press As Action, work As Action(Of T))
+        Dim failed As Exception = Nothing
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   Dim f = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Modal)
+                                   If f Is Nothing Then Return
+                                   timer.Stop()
+                                   Try
+                                       work(f)
+                                   Catch ex As Exception
+                                       failed = ex
+                                   End Try
+                                   If f.Visible Then f.Close()
+                               End Sub
+        timer.Start()
+        press()
+        timer.Dispose()
+        If failed IsNot Nothing Then Throw failed
+    End Sub
+
+    ' YPYS: the day shift's schedule lists the category's machine; a line of production order YPMO1 is added on it through the
+    ' add window, and the schedule read again shows the item and quantity.
+    <Fact>
+    Public Sub DailySche_AddsAnOrderLineOnTheMachine()
+        Orders()
+        Dim screen = Session.Open("YPYS")
+        Session.Enter(screen, "slkDepartID", "YPD1")
+        Session.Enter(screen, "slkMacCateID", "YPCAT")
+        Session.Enter(screen, "optShift", "1N")
+        Session.Press(screen, "btnAdd")
+        Dim grid = Session.Find(Of GridView)(screen, "dgbItem")
+        Assert.Equal({"YPMAC1", ""}, {CStr(grid.GetRowCellValue(0, "MachineID")), CStr(grid.GetRowCellValue(0, "RowID"))})
+        Dim tabs = Session.Find(Of Control)(screen, "tabGrid")
+        Dim add = tabs.Parent.Controls.OfType(Of FlowLayoutPanel).SelectMany(Function(p) p.Controls.OfType(Of Button)).
+            Single(Function(b) CStr(CType(b.Tag, DevExpress.XtraEditors.Controls.EditorButton).Tag) = "Add")
+        WhileShown(Of YP_frmDailyScheAdd)(Sub() add.PerformClick(),
+            Sub(f)
+                Session.Enter(f, "txtMOID", "YPMO1")
+                Session.Press(f, "btnData")
+                Dim found = Session.Find(Of GridView)(f, "dgbDetail")
+                Assert.Equal(1000D, CDec(found.GetRowCellValue(0, "QtyUM1")))
+                found.GetType().GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(found, {New KeyEventArgs(Keys.Return)})
+                Session.Enter(f, "nudQtyUM1", 300D)
+                Session.Press(f, "btnSave")
+            End Sub)
+        grid = Session.Find(Of GridView)(screen, "dgbItem")
+        Assert.Equal({"YPITEM", "300"}, {CStr(grid.GetRowCellValue(0, "ItemID")), CDec(grid.GetRowCellValue(0, "QtyUM1")).ToString("0")})
+        Assert.Equal(300D, CDec(Value("SELECT s.QtyUM1 FROM YP_tblDailySche s JOIN YP_tblDailyList d ON d.MRowID = s.MRowID " &
+                                      "WHERE d.DepartID = 'YPD1' AND d.TransID = 'YPY' AND s.MachineID = 'YPMAC1' AND s.MOfRowID = 'YPTMOF1'")))
+    End Sub
+    ' The add window's capacity: the category's daily quantity (YPZC) over the hours of the line's span.
+    <Fact>
+    Public Sub DailySche_CapacityIsTheDailyQuantityOverTheHours()
+        Orders()
+        Exec("DELETE FROM YP_tblCapacity WHERE CodeID = 'YPCAT'")
+        Exec("INSERT INTO YP_tblCapacity (TransID, CodeID, DailyQty1) VALUES ('YPZ', 'YPCAT', 480)")
+        Dim plan As New YP_clsDailySche
+        Dim row = New DataTable().Columns.Add("MachineID").Table.Columns.Add("FItemID").Table.Columns.Add("Time1", GetType(Date)).Table.Columns.Add("Time2", GetType(Date)).Table.NewRow()
+        row.ItemArray = {"YPMAC1", "YPITEM", #1/2/2026 6:00:00 AM#, #1/2/2026 12:00:00 PM#}
+        Assert.Equal(120D, plan.ItemCapa(row))
+        Exec("DELETE FROM YP_tblCapacity WHERE CodeID = 'YPCAT'")
+    End Sub
+
+    ' Copy fills an empty plan with the lines of the latest earlier plan of the same line, moved by the time between the shifts'
+    ' starts (yesterday's day shift at 06:00 to today's night shift at 18:00).
+    <Fact>
+    Public Sub DailySche_CopyMovesTheLatestEarlierPlanToTheShift()
+        Orders()
+        Exec("DELETE FROM YP_tblDailyList WHERE DepartID = 'YPD1' AND TransID = 'YPY'")
+        Exec("INSERT INTO YP_tblDailyList (MRowID, TransID, DepartID, MacCateID, WorkDate, ShiftCode) VALUES " &
+             "('YPTCA', 'YPY', 'YPD1', 'YPCAT', DATE_SUB(CURDATE(), INTERVAL 1 DAY), '1N'), ('YPTCB', 'YPY', 'YPD1', 'YPCAT', CURDATE(), '2D')")
+        Exec("INSERT INTO YP_tblDailySche (RowID, MRowID, MachineID, MOfRowID, Time1, Time2, QtyUM1) VALUES " &
+             "('YPTCA1', 'YPTCA', 'YPMAC1', 'YPTMOF1', TIMESTAMPADD(HOUR, -18, CURDATE()), TIMESTAMPADD(HOUR, -14, CURDATE()), 40)")
+        Dim plan As New YP_clsDailySche
+        plan.Daily.MRowID = "YPTCB"
+        Assert.True(plan.ListCopy())
+        Assert.Equal(Today.AddHours(18), CDate(Value("SELECT Time1 FROM YP_tblDailySche WHERE MRowID = 'YPTCB' AND QtyUM1 = 40")))
+    End Sub
+    ' YPVR: the delivery orders list the requisition's line due today; its trip number is saved on the requisition and shown again.
+    <Fact>
+    Public Sub DeliveryRequire_SavesTheTripOfTheRequisition()
+        Orders()
+        Exec("DELETE FROM IM_tblRequireItem WHERE MRowID = 'YPTRQ'")
+        Exec("DELETE FROM IM_tblRequire WHERE MRowID = 'YPTRQ'")
+        Exec("DELETE FROM GA_tblEntry WHERE MRowID = 'YPTRQ'")
+        Exec("INSERT INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, TransID) VALUES ('YPTRQ', 'YPRQ1', CURDATE(), 'IS')")
+        Exec("INSERT INTO IM_tblRequire (MRowID, TransIV, DevDate) VALUES ('YPTRQ', 'SI', CURDATE())")
+        Exec("INSERT INTO IM_tblRequireItem (RowID, MRowID, ItemID, QtyUM1) VALUES ('YPTRQI', 'YPTRQ', 'YPITEM', 50)")
+        Dim screen = Session.Open("YPVR")
+        Session.Press(Session.Find(Of Control)(screen, "JS_PrintBar1"), "btnPrint")
+        Session.Press(screen, "btnEdit")
+        Dim grid = Session.Find(Of GridView)(screen, "dgbItem")
+        Dim row = Enumerable.Range(0, grid.RowCount).Single(Function(i) CStr(grid.GetRowCellValue(i, "EntryID")) = "YPRQ1")
+        grid.SetRowCellValue(row, "DevShipNo", "3")
+        Session.Press(screen, "btnSave")
+        Assert.Equal("3", CStr(Value("SELECT DevShipNo FROM IM_tblRequire WHERE MRowID = 'YPTRQ'")))
+        grid = Session.Find(Of GridView)(screen, "dgbItem")
+        row = Enumerable.Range(0, grid.RowCount).Single(Function(i) CStr(grid.GetRowCellValue(i, "EntryID")) = "YPRQ1")
+        Assert.Equal("3", CStr(grid.GetRowCellValue(row, "DevShipNo")))
+    End Sub
 End Class
