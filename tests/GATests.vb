@@ -128,4 +128,106 @@ Public Class GATests
         Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
         Assert.Equal({"  50", "TGAJ TGAC 1000"}, Enumerable.Range(0, grid.RowCount).Select(Function(i) grid.GetRowCellValue(i, "JobID") & " " & grid.GetRowCellValue(i, "CostID") & " " & CDec(grid.GetRowCellValue(i, "Amount")).ToString("0")).ToArray())
     End Sub
+
+    ' Opens a calculation dialog from the menu and does work on it before it is closed.
+    Private Shared Sub OnDialog(code As String, work As Action(Of Form))
+        Dim failed As Exception = Nothing
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   Dim f = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.Modal)
+                                   If f Is Nothing Then Return
+                                   timer.Stop()
+                                   Try
+                                       work(f)
+                                   Catch ex As Exception
+                                       failed = ex
+                                   End Try
+                                   f.DialogResult = DialogResult.Cancel
+                               End Sub
+        timer.Start()
+        Call New Welvotro.frmMain().Show()
+        Welvotro.AP.AP_Menu.MenuMdi(New JS_MenuAllow With {.MenuID = code})
+        timer.Dispose()
+        If failed IsNot Nothing Then Throw failed
+    End Sub
+
+    Private Shared Sub Rule(mRowID As String, lines As String)
+        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('627T', 'Chi phí chung GA', 7), ('154T', 'Chi phí dở dang GA', 6), ('TGA9', 'Tiền GA 9', 3)")
+        Exec("DELETE FROM GA_tblAllocateDetail WHERE MRowID = '" & mRowID & "'")
+        Exec("DELETE FROM GA_tblAllocate WHERE MRowID = '" & mRowID & "'")
+        Exec("INSERT INTO GA_tblAllocate (MRowID, BranchID, AcctID, Memo1) VALUES ('" & mRowID & "', '" & JS_BranchID & "', '627T', 'PB " & mRowID & "')")
+        Exec("INSERT INTO GA_tblAllocateDetail (MRowID, AcctID, JobID, Ratio) VALUES " & lines)
+    End Sub
+
+    Private Shared Function Allocated(mRowID As String) As String()
+        Return Rows("SELECT CONCAT(d.AccountID, ' ', d.JobID, ' ', CAST(d.Debit - d.Credit AS SIGNED)) FROM GA_tblEntry e JOIN GA_tblEntryDetail d ON d.MRowID = e.MRowID WHERE e.SysID = '" & mRowID & "' ORDER BY d.iRow")
+    End Function
+
+    <Fact>
+    Public Sub AllocationSetup_SavesTheRuleWithItsLinesAndReopensThem()
+        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('627T', 'Chi phí chung GA', 7), ('154T', 'Chi phí dở dang GA', 6)")
+        Exec("INSERT IGNORE INTO CL_tblJobList (JobID, JobName1) VALUES ('J1', 'Việc 1'), ('J2', 'Việc 2')")
+        Exec("DELETE FROM GA_tblAllocateDetail")
+        Exec("DELETE FROM GA_tblAllocate")
+        Dim screen = Session.Open("GAS")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "cmbAcctID", "627T")
+        Session.Enter(screen, "txtMemo1", "Phân bổ 627T")
+        Dim list = Session.Find(Of GA.GA_clsAllocate)(screen, "List")
+        For Each l In {("J1", 60D), ("J2", 40D)}
+            Dim row = list.DetailAdd()
+            row("AcctID") = "154T" : row("JobID") = l.Item1 : row("Ratio") = l.Item2
+        Next
+        Session.Press(screen, "btnSave")
+        Assert.Equal({"627T PS3 Phân bổ 627T"}, Rows("SELECT CONCAT(AcctID, ' ', ValueID, ' ', Memo1) FROM GA_tblAllocate"))
+        ' The save reads the rule's lines back from the database.
+        Dim lines = Session.Find(Of GridView)(screen, "dgvDetail")
+        Assert.Equal({"154T J1 60", "154T J2 40"}, Enumerable.Range(0, lines.RowCount).Select(Function(i) lines.GetRowCellValue(i, "AcctID") & " " & lines.GetRowCellValue(i, "JobID") & " " & CDec(lines.GetRowCellValue(i, "Ratio")).ToString("0")).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub AllocationRun_SharesTheMovementByRatioIntoOneEntryThatARerunReplaces()
+        Rule("TGA-AR", "('TGA-AR', '154T', 'J1', 60), ('TGA-AR', '154T', 'J2', 40)")
+        Exec("DELETE d FROM GA_tblEntryDetail d JOIN GA_tblEntry e ON e.MRowID = d.MRowID WHERE e.SysID = 'TGA-AR' OR e.MRowID = 'TGA-ARS'")
+        Exec("DELETE FROM GA_tblEntry WHERE SysID = 'TGA-AR' OR MRowID = 'TGA-ARS'")
+        Exec("INSERT INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, TransID, BranchID) VALUES ('TGA-ARS', 'TGA-ARS', CURDATE(), 'GJ', '" & JS_BranchID & "')")
+        Exec("INSERT INTO GA_tblEntryDetail (RowID, MRowID, AccountID, Debit, Credit, iRow) VALUES ('TGA-ARSA', 'TGA-ARS', '627T', 1005, 0, 1), ('TGA-ARSB', 'TGA-ARS', 'TGA9', 0, 1005, 2)")
+        OnDialog("GAR", Sub(f)
+                            Dim grid = Session.Find(Of GridView)(f, "dgvList")
+                            Dim i = Enumerable.Range(0, grid.RowCount).Single(Function(r) CStr(grid.GetRowCellValue(r, "MRowID")) = "TGA-AR")
+                            grid.SelectRow(i)
+                            Session.Press(f, "btnPrint")
+                            Session.Press(f, "btnPrint")
+                        End Sub)
+        Assert.Equal({"154T J1 603", "154T J2 402", "627T  -1005"}, Allocated("TGA-AR"))
+    End Sub
+
+    <Fact>
+    Public Sub AllocationRun_TakesCreditMovementAsNegativeAndLeavesTheRoundingToTheLastLine()
+        Rule("TGA-AC", "('TGA-AC', '154T', 'J1', 33.33), ('TGA-AC', '154T', 'J2', 33.33), ('TGA-AC', '154T', 'J3', 33.34)")
+        Exec("UPDATE GA_tblAllocate SET ValueID = 'PS2' WHERE MRowID = 'TGA-AC'")
+        Exec("DELETE FROM GA_tblEntryDetail WHERE MRowID = 'TGA-ACS'")
+        Exec("DELETE FROM GA_tblEntry WHERE MRowID = 'TGA-ACS'")
+        Exec("INSERT INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, TransID, BranchID) VALUES ('TGA-ACS', 'TGA-ACS', '2026-01-10', 'GJ', '" & JS_BranchID & "')")
+        Exec("INSERT INTO GA_tblEntryDetail (RowID, MRowID, AccountID, Debit, Credit, iRow) VALUES ('TGA-ACSA', 'TGA-ACS', '627T', 0, 100, 1), ('TGA-ACSB', 'TGA-ACS', 'TGA9', 100, 0, 2)")
+        Exec("CALL GA_spAlloCalc_Run('TGA-AC', '2026-01-01', '2026-01-31', 'PB-AC', 'admin')")
+        Assert.Equal({"154T J1 -33", "154T J2 -33", "154T J3 -34", "627T  100"}, Allocated("TGA-AC"))
+    End Sub
+
+    <Fact>
+    Public Sub Recalculation_WorksTheDebtDocumentsBalancesOutAgainFromTheirLines()
+        Exec("DELETE FROM DM_tblDebtList WHERE DebtID = 'TGA-DEBT'")
+        Exec("INSERT INTO DM_tblDebtList (DebtID, RefID, DebtAcctID) VALUES ('TGA-DEBT', 'TGA-DEBT', '131')")
+        Exec("REPLACE INTO DM_tblDebtBal (DebtID, BaseBal) VALUES ('TGA-DEBT', 1)")
+        Entry("TGA-DBT", 0)
+        Exec("UPDATE GA_tblEntryDetail SET DebtID = 'TGA-DEBT' WHERE MRowID = 'TGA-DBT' AND AccountID = 'TGA2'")
+        OnDialog("GRB", Sub(f)
+                            For Each box In {"chk1", "chk3", "chk4", "chk5", "chk6"}
+                                Session.Enter(f, box, False)
+                            Next
+                            Session.Enter(f, "chk2", True)
+                            Session.Press(f, "btnPrint")
+                        End Sub)
+        Assert.Equal({"1050"}, Rows("SELECT CAST(BaseBal AS SIGNED) FROM DM_tblDebtBal WHERE DebtID = 'TGA-DEBT'"))
+    End Sub
 End Class

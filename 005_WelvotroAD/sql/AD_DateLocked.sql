@@ -7,6 +7,7 @@ CREATE TABLE AD_tblTransList (
     ModuleID   VARCHAR(10)  NOT NULL DEFAULT '',
     IsTrans    BOOLEAN      NOT NULL DEFAULT 1,
     IsInventory BOOLEAN     NOT NULL DEFAULT 0,
+    IsJournal  BOOLEAN      NOT NULL DEFAULT 0,
     iRow       INT          NOT NULL DEFAULT 0
 );
 

@@ -1,0 +1,25 @@
+-- Input invoice checks (GA_rptInvInVerified, GA40): the invoice lines on the input VAT accounts 133* between the dates, of one
+-- seller's tax code (InvCode; '' or '%' all) and of at least InvAmt after VAT; the seller in the fixed band.
+
+DELIMITER //
+
+CREATE PROCEDURE GA_rptInvInVerified(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN InvCode VARCHAR(50), IN InvAmt DECIMAL(18,4),
+    IN iData TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
+BEGIN
+    DROP TEMPORARY TABLE IF EXISTS GA_tmpOut;
+    CREATE TEMPORARY TABLE GA_tmpOut AS
+    SELECT e.MRowID, e.TransID, e.DocumentID, e.DocumentDate, d.InvCode, d.InvName, d.InvAddr, d.InvForm, d.InvSeri, d.InvNo, d.InvDate,
+           IFNULL(v.InvBuyer, '') AS InvBuyer, d.InvRemark, d.BaseAmtBefVat, d.BaseAmtVat, d.BaseAmtBefVat + d.BaseAmtVat AS BaseAmtAftVat,
+           d.VatID, IF(d.VatAcctID <> '', d.VatAcctID, d.AccountID) AS VatAcctID
+      FROM GA_tblEntry e
+      JOIN GA_tblEntryDetail d ON d.MRowID = e.MRowID AND d.SessionID = '' AND d.InvNo <> ''
+      LEFT JOIN GA_tblEntryDev v ON v.MRowID = e.MRowID AND v.SessionID = ''
+     WHERE e.DocumentDate BETWEEN Date1 AND Date2 AND (IFNULL(iData, 0) = 0 OR e.iData = iData)
+       AND IF(d.VatAcctID <> '', d.VatAcctID, d.AccountID) LIKE '133%'
+       AND (IFNULL(InvCode, '') IN ('', '%') OR d.InvCode = InvCode)
+       AND d.BaseAmtBefVat + d.BaseAmtVat >= IFNULL(InvAmt, 0)
+     ORDER BY d.InvCode, d.InvDate, d.InvNo;
+    CALL GA_spReport_Output(OutputName, 'InvInVerified', IsReturn);
+END //
+
+DELIMITER ;
