@@ -145,7 +145,7 @@ Public Class GATests
                                    f.DialogResult = DialogResult.Cancel
                                End Sub
         timer.Start()
-        Call New Welvotro.frmMain().Show()
+        If Not Application.OpenForms.OfType(Of Welvotro.frmMain).Any() Then Call New Welvotro.frmMain().Show()
         Welvotro.AP.AP_Menu.MenuMdi(New JS_MenuAllow With {.MenuID = code})
         timer.Dispose()
         If failed IsNot Nothing Then Throw failed

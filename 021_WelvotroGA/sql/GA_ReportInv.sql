@@ -23,3 +23,39 @@ BEGIN
 END //
 
 DELIMITER ;
+
+-- The VAT invoice lists (GA_rptInvIn GA31, GA_rptInvOut GA32, and their tax-form export): the invoice lines between the dates on
+-- the VAT account AccountID ('', '%' or '<Listed>': the input 133* or output 3331* ones), with their VAT rate's group and rate.
+DELIMITER //
+
+CREATE PROCEDURE GA_spReport_InvList(IN Name VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN AccountID VARCHAR(50), IN iData TINYINT,
+    IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
+BEGIN
+    DECLARE vAcct VARCHAR(51) DEFAULT IF(IFNULL(AccountID, '') IN ('', '%', '<Listed>'), IF(Name = 'InvOut', '3331%', '133%'), CONCAT(AccountID, '%'));
+    DROP TEMPORARY TABLE IF EXISTS GA_tmpOut;
+    CREATE TEMPORARY TABLE GA_tmpOut AS
+    SELECT IFNULL(t.GroupID, '') AS GroupID, e.MRowID, e.TransID, e.DocumentID, e.DocumentDate, d.InvForm, d.InvSeri, d.InvNo, d.InvDate,
+           d.InvName, d.InvCode, d.InvAddr, d.InvRemark, d.VatID, IFNULL(t.VatPer, 0) AS VatPer, d.BaseAmtBefVat, d.BaseAmtVat,
+           d.BaseAmtBefVat + d.BaseAmtVat AS BaseAmtAftVat, IF(d.VatAcctID <> '', d.VatAcctID, d.AccountID) AS VatAcctID
+      FROM GA_tblEntry e
+      JOIN GA_tblEntryDetail d ON d.MRowID = e.MRowID AND d.SessionID = '' AND d.InvNo <> ''
+      LEFT JOIN CL_tblVatList t ON t.VatID = d.VatID
+     WHERE e.DocumentDate BETWEEN Date1 AND Date2 AND (IFNULL(iData, 0) = 0 OR e.iData = iData)
+       AND IF(d.VatAcctID <> '', d.VatAcctID, d.AccountID) LIKE vAcct
+     ORDER BY GroupID, d.InvDate, d.InvNo;
+    CALL GA_spReport_Output(OutputName, Name, IsReturn);
+END //
+
+CREATE PROCEDURE GA_rptInvIn(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN AccountID VARCHAR(50), IN iData TINYINT,
+    IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
+BEGIN
+    CALL GA_spReport_InvList('InvIn', Date1, Date2, AccountID, iData, IsReturn, OutputName);
+END //
+
+CREATE PROCEDURE GA_rptInvOut(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN AccountID VARCHAR(50), IN iData TINYINT,
+    IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
+BEGIN
+    CALL GA_spReport_InvList('InvOut', Date1, Date2, AccountID, iData, IsReturn, OutputName);
+END //
+
+DELIMITER ;
