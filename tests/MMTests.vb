@@ -1,7 +1,7 @@
 Imports DevExpress.XtraGrid.Views.Grid
 
-' MM's production screens as the user drives them: the norm MN (a product's materials), the norm margins MNR, the machine
-' capacity MMC.
+' MM's production screens as the user drives them: the norm MN (a product's materials), the norm margins MNR, the stock check
+' MEQ, the clearing of an order's materials MOC; a move's and a receipt's rules.
 <Collection("Program")>
 Public Class MMTests
     Private Const Product = "T38P", Material = "T38M"
@@ -39,6 +39,14 @@ Public Class MMTests
         Next
         Exec("DELETE FROM MM_tblNorm WHERE FItemID = '" & Product & "'")
         JS_dtItem = Nothing : JS_dtUnit = Nothing
+    End Sub
+
+    ' The product's norm: 2.5 of the material a unit with 10 % loss, and 5 % of the product back as scrap of the material.
+    Private Shared Sub Norm()
+        Items()
+        Exec("INSERT INTO MM_tblNorm (MRowID, FItemID, VerID, VerDate1, iApp) VALUES ('T38N1', '" & Product & "', 'SX', CURDATE(), 3)")
+        Exec("INSERT INTO MM_tblNormM (RowID, MRowID, MItemID, QtyUM1, LossPer) VALUES ('T38N1M', 'T38N1', '" & Material & "', 2.5, 10)")
+        Exec("INSERT INTO MM_tblNormS (RowID, MRowID, SItemID, ScrapPer) VALUES ('T38N1S', 'T38N1', '" & Material & "', 5)")
     End Sub
 
     <Fact>
@@ -101,5 +109,70 @@ Public Class MMTests
                 Assert.Equal(c.Over, move.IsOver1())
             End Using
         Next
+    End Sub
+
+    ' MEQ: what 5 units take by the norm (2.75 each with the loss) against the material's stock of 10: 3.75 short, 3 units made whole.
+    <Fact>
+    Public Sub Equation_ShowsWhatTheNormTakesAgainstTheStock()
+        Norm()
+        Exec("DELETE FROM IM_tblEntryItem WHERE ItemID = '" & Material & "'")
+        Exec("INSERT INTO IM_tblEntryItem (RowID, MRowID, ItemID, QtyUM1, IsInput) VALUES ('T38I2', 'T38E2', '" & Material & "', 10, 1)")
+        Dim screen = Session.Open("MEQ")
+        Session.Enter(screen, "txtItemID", Product)
+        Session.Enter(screen, "cmbVerID", "SX")
+        Session.Enter(screen, "nudQtyUM1", 5D)
+        Session.Press(screen, "btnPrint")
+        Dim grid = Session.Find(Of GridView)(screen, "dgvDetail")
+        Assert.Equal(1, grid.RowCount)
+        Assert.Equal({13.75D, 10D, 3.75D, 3D}, {"QtyUM1RQ", "QtyUM1ST", "QtyUM1LK", "QtyFItem"}.Select(Function(c) CDec(grid.GetRowCellValue(0, c))))
+    End Sub
+
+    ' MOC: an order holds what was issued to it less what its receipts used (10 - 4); the clearing saves that as an IE voucher on the
+    ' order, and the order holds nothing after it.
+    <Fact>
+    Public Sub MaterialClear_SavesAnOrdersLeftoverAsAVoucherAndTheOrderHoldsNoMore()
+        Items()
+        Exec("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1) VALUES ('T38V', 'Xưởng thử')")
+        Exec("INSERT IGNORE INTO CL_tblItemIEMode (IEModeID, IEModeName1, iIEMode, TransID) VALUES ('T38X', 'Vét thử', 2, 'IE')")
+        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1) VALUES ('621T38', 'Chi phí nguyên liệu thử')")
+        Exec("DELETE FROM IM_tblEntryItem WHERE MOMRowID = 'T38O3'")
+        Exec("DELETE FROM MM_tblProductM WHERE MOMRowID = 'T38O3'")
+        Exec("DELETE FROM GA_tblEntry WHERE MRowID IN ('T38E3', 'T38E4')")
+        Exec("REPLACE INTO MM_tblOrder (MRowID, OrderID, OrderDate, ObjectID, BranchID, TransID) VALUES ('T38O3', 'T38O-3', CURDATE(), 'T38V', '" & JS_BranchID & "', 'MO')")
+        Exec("INSERT INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, TransID) VALUES ('T38E3', 'T38E-3', CURDATE(), 'ME'), ('T38E4', 'T38E-4', CURDATE(), 'MF')")
+        Exec("INSERT INTO IM_tblEntryItem (RowID, MRowID, MOMRowID, ItemID, StoreID, QtyUM1, IsInput) VALUES ('T38I3', 'T38E3', 'T38O3', '" & Material & "', 'K1', 10, 0)")
+        Exec("INSERT INTO MM_tblProductM (RowID, MRowID, MOMRowID, MItemID, StoreID, QtyUM1) VALUES ('T38U4', 'T38E4', 'T38O3', '" & Material & "', 'K1', 4)")
+        Dim screen = Session.Open("MOC")
+        Session.Enter(screen, "cmbIEModeID", "T38X")
+        Session.Enter(screen, "txtMOID", "T38O-3")
+        Using Session.Answer(DialogResult.No)
+            Session.Press(screen, "btnAdd")
+        End Using
+        Dim grid = Session.Find(Of GridView)(screen, "dgvDetail")
+        Assert.Equal(6D, CDec(grid.GetRowCellValue(0, "QtyUM1")))
+        grid.SetRowCellValue(0, "OffAcctID", "621T38")
+        Using Session.Answer(DialogResult.OK)
+            Session.Press(screen, "btnSave")
+        End Using
+        Assert.Equal({"IE|MOC|6.0000"}, Rows("SELECT e.TransID, e.SysID, i.QtyUM1 FROM IM_tblEntryItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID WHERE i.MOMRowID = 'T38O3' AND e.SysID = 'MOC'"))
+        Assert.Empty(Rows("CALL MM_spMaterialClear_Get('T38O-3', CURDATE())"))
+    End Sub
+
+    ' A receipt's materials are its products' quantity times their norm's materials with the loss (4 x 2.5 x 1.1), from the store
+    ' given; its scrap is the norm's share of the products (5 % of 4).
+    <Fact>
+    Public Sub Receipt_TakesMaterialsAndScrapByTheProductsNorm()
+        Norm()
+        Dim receipt As New MM.MM_clsProduct With {.Trans = New JS_clsTrans With {.TransID = "MF"}, .SessionID = "T38S9"}
+        receipt.ListLoad(" WHERE 1 = 0")
+        receipt.ItemFLoad(False)
+        Dim line = receipt.ItemFData.NewRow()
+        line("FItemID") = Product : line("QtyUM1") = 4D : line("IsScrap") = False : line("iItem") = 7
+        receipt.ItemFData.Rows.Add(line)
+        Assert.True(receipt.ItemFSave())
+        receipt.ItemMCalc("K1")
+        Assert.Equal({Material & "|11.0000|K1"}, receipt.ItemMData.Rows.Cast(Of DataRow).Select(Function(r) r("MItemID") & "|" & CDec(r("QtyUM1")).ToString("0.0000") & "|" & r("StoreID")))
+        receipt.ItemSCalc()
+        Assert.Equal({Product & "|False|4.0000", Material & "|True|0.2000"}, receipt.ItemFData.Rows.Cast(Of DataRow).Select(Function(r) r("FItemID") & "|" & CStr(r("IsScrap")) & "|" & CDec(r("QtyUM1")).ToString("0.0000")))
     End Sub
 End Class

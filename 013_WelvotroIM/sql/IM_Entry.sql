@@ -137,12 +137,12 @@ BEGIN
 END //
 
 -- Adds (iSave 2) or changes a document and puts the lines staged under SessionID in place of its old ones; returns MRowID,
--- DocumentID, IsReturn. An empty number with IsAutoID gets the next one on FixedID.
+-- DocumentID, IsReturn. An empty number with IsAutoID gets the next one on FixedID. iSource: the source MM's clearing (MOC) names.
 CREATE PROCEDURE IM_spInside_Save(IN MRowID VARCHAR(20), IN DocumentID VARCHAR(50), IN DocumentDate DATE, IN EntryTime DATETIME,
     IN Memo1 VARCHAR(250), IN Memo2 VARCHAR(250), IN ObjectID VARCHAR(50), IN BranchID VARCHAR(10), IN TransID VARCHAR(10),
     IN IEModeID VARCHAR(50), IN StageID VARCHAR(50), IN DebtID VARCHAR(50), IN SysID VARCHAR(20), IN iData TINYINT, IN iApp TINYINT,
     IN CreatorID VARCHAR(20), IN iSave TINYINT, IN FixedID VARCHAR(50), IN LenNo TINYINT, IN IsFront BOOLEAN, IN IsAutoID BOOLEAN,
-    IN SessionID VARCHAR(20))
+    IN SessionID VARCHAR(20), IN iSource TINYINT)
 BEGIN
     DECLARE vID VARCHAR(20) DEFAULT IFNULL(MRowID, '');
     DECLARE vDoc VARCHAR(50) DEFAULT IFNULL(DocumentID, '');

@@ -120,7 +120,8 @@ END //
 
 CREATE PROCEDURE MM_spOrder_Get(IN MOID VARCHAR(50))
 BEGIN
-    SELECT o.* FROM MM_tblOrder o WHERE o.OrderID = MOID;
+    SELECT o.*, IFNULL(b.ObjectName1, '') AS ObjectName1 FROM MM_tblOrder o LEFT JOIN CL_tblObjectList b ON b.ObjectID = o.ObjectID
+     WHERE o.OrderID = MOID;
 END //
 
 -- Adds (a new key when MRowID is empty; an empty number with IsAutoID gets the next one on FixedID) or changes an order and puts

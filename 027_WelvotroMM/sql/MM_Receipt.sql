@@ -112,24 +112,22 @@ BEGIN
 END //
 
 -- The product, scrap and service lines of receipt MRowID (IsTemp: those staged under the session given as MRowID), with the item's
--- units and the order's number.
+-- units and the order's number; IsScrap (a Boolean) and iItem (a byte) as their tables hold them, since the screen's line split reads
+-- them by type (a UNION would widen them).
 CREATE PROCEDURE MM_spProductF_Load(IN MRowID VARCHAR(20), IN IsTemp BOOLEAN)
 BEGIN
-    SELECT q.*, IFNULL(c.ItemName1, '') AS ItemName1, IFNULL(c.UMID1, '') AS UMID1, IFNULL(c.UMID2, '') AS UMID2, IFNULL(c.UMID3, '') AS UMID3,
+    DROP TEMPORARY TABLE IF EXISTS MM_tmpLoadF;
+    CREATE TEMPORARY TABLE MM_tmpLoadF LIKE MM_tmpProductF;
+    INSERT INTO MM_tmpLoadF SELECT '', f.* FROM MM_tblProductF f WHERE NOT IFNULL(IsTemp, 0) AND f.MRowID = MRowID;
+    INSERT INTO MM_tmpLoadF SELECT t.* FROM MM_tmpProductF t WHERE IFNULL(IsTemp, 0) AND t.SessionID = MRowID;
+    SELECT q.RowID, q.MRowID, q.SOMRowID, q.MPMRowID, q.MOMRowID, q.IRSRowID, q.SODRowID, q.FItemID, q.FColorID, q.FSizeID, q.AbcID,
+           q.LotID, q.QtyUM1, q.QtyUM2, q.QtyUM3, q.CostUM1, q.CostUM2, q.CostAmt, q.StoreID, q.LocalID, q.IvmAcctID, q.OffAcctID,
+           q.ProjID, q.JobID, q.CostID, q.UMID, q.QtyUM, q.CostOM, q.AmtBefVat, q.VatID, q.AmtOfVat, q.IsScrap, q.Remark1, q.Remark2,
+           q.ViewF3ID, q.iRow, IFNULL(c.ItemName1, '') AS ItemName1, IFNULL(c.UMID1, '') AS UMID1, IFNULL(c.UMID2, '') AS UMID2, IFNULL(c.UMID3, '') AS UMID3,
            IFNULL(c.iDecUM1, 0) AS iDecUM1, IFNULL(c.iDecUM2, 0) AS iDecUM2, IFNULL(c.Factor1, 1) AS Factor1, IFNULL(c.Factor3, 0) AS Factor3,
-           IFNULL(c.IsColor, 0) AS IsColor, IFNULL(c.IsSize, 0) AS IsSize, IFNULL(c.iItem, 0) AS iItem, IFNULL(o.OrderID, '') AS MOID,
+           IFNULL(c.IsColor, 0) AS IsColor, IFNULL(c.IsSize, 0) AS IsSize, c.iItem, IFNULL(o.OrderID, '') AS MOID,
            IFNULL(l.LotNo, '') AS LotNo, 0 AS iLocked, '' AS CellHint
-      FROM (SELECT f.RowID, f.MRowID, f.SOMRowID, f.MPMRowID, f.MOMRowID, f.IRSRowID, f.SODRowID, f.FItemID, f.FColorID, f.FSizeID, f.AbcID,
-                   f.LotID, f.QtyUM1, f.QtyUM2, f.QtyUM3, f.CostUM1, f.CostUM2, f.CostAmt, f.StoreID, f.LocalID, f.IvmAcctID, f.OffAcctID,
-                   f.ProjID, f.JobID, f.CostID, f.UMID, f.QtyUM, f.CostOM, f.AmtBefVat, f.VatID, f.AmtOfVat, f.IsScrap, f.Remark1, f.Remark2,
-                   f.ViewF3ID, f.iRow
-              FROM MM_tblProductF f WHERE NOT IFNULL(IsTemp, 0) AND f.MRowID = MRowID
-            UNION ALL
-            SELECT t.RowID, t.MRowID, t.SOMRowID, t.MPMRowID, t.MOMRowID, t.IRSRowID, t.SODRowID, t.FItemID, t.FColorID, t.FSizeID, t.AbcID,
-                   t.LotID, t.QtyUM1, t.QtyUM2, t.QtyUM3, t.CostUM1, t.CostUM2, t.CostAmt, t.StoreID, t.LocalID, t.IvmAcctID, t.OffAcctID,
-                   t.ProjID, t.JobID, t.CostID, t.UMID, t.QtyUM, t.CostOM, t.AmtBefVat, t.VatID, t.AmtOfVat, t.IsScrap, t.Remark1, t.Remark2,
-                   t.ViewF3ID, t.iRow
-              FROM MM_tmpProductF t WHERE IFNULL(IsTemp, 0) AND t.SessionID = MRowID) q
+      FROM MM_tmpLoadF q
       LEFT JOIN CL_tblItemList c ON c.ItemID = q.FItemID LEFT JOIN MM_tblOrder o ON o.MRowID = q.MOMRowID
       LEFT JOIN CL_tblItemLot l ON l.LotID = q.LotID
      ORDER BY q.iRow;
