@@ -1,7 +1,8 @@
 Imports DevExpress.XtraGrid.Views.Grid
 
 ' MM's production screens as the user drives them: the norm MN (a product's materials), the norm margins MNR, the stock check
-' MEQ, the clearing of an order's materials MOC; a move's and a receipt's rules.
+' MEQ, the clearing of an order's materials MOC, the data check MM91, the wage prices in the norms MNJ, the production follow-up
+' MM80; a move's and a receipt's rules.
 <Collection("Program")>
 Public Class MMTests
     Private Const Product = "T38P", Material = "T38M"
@@ -163,7 +164,7 @@ Public Class MMTests
     <Fact>
     Public Sub Receipt_TakesMaterialsAndScrapByTheProductsNorm()
         Norm()
-        Dim receipt As New MM.MM_clsProduct With {.Trans = New JS_clsTrans With {.TransID = "MF"}, .SessionID = "T38S9"}
+        Dim receipt As New MM.MM_clsProduct With {.Trans = New JS_clsTrans With {.TransID = "MF"}, .SessionID = JS_NewID()}
         receipt.ListLoad(" WHERE 1 = 0")
         receipt.ItemFLoad(False)
         Dim line = receipt.ItemFData.NewRow()
@@ -174,5 +175,89 @@ Public Class MMTests
         Assert.Equal({Material & "|11.0000|K1"}, receipt.ItemMData.Rows.Cast(Of DataRow).Select(Function(r) r("MItemID") & "|" & CDec(r("QtyUM1")).ToString("0.0000") & "|" & r("StoreID")))
         receipt.ItemSCalc()
         Assert.Equal({Product & "|False|4.0000", Material & "|True|0.2000"}, receipt.ItemFData.Rows.Cast(Of DataRow).Select(Function(r) r("FItemID") & "|" & CStr(r("IsScrap")) & "|" & CDec(r("QtyUM1")).ToString("0.0000")))
+    End Sub
+
+    ' Opens a menu code whose screen is a dialog, does work on it and closes it.
+    Private Shared Sub OnDialog(Of T As Form)(code As String, work As Action(Of T))
+        Dim failed As Exception = Nothing
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   Dim f = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible)
+                                   If f Is Nothing Then Return
+                                   timer.Stop()
+                                   Try
+                                       work(f)
+                                   Catch ex As Exception
+                                       failed = ex
+                                   End Try
+                                   f.DialogResult = DialogResult.Cancel
+                               End Sub
+        timer.Start()
+        For Each old In Application.OpenForms.OfType(Of frmMain).ToArray()
+            old.Dispose()
+        Next
+        Dim main As New frmMain
+        main.Show()
+        AP.AP_Menu.MenuMdi(New JS_MenuAllow With {.MenuID = code})
+        timer.Dispose()
+        If failed IsNot Nothing Then Throw failed
+    End Sub
+
+    ' MM91: a voucher dated before the order it serves is listed; the repair moves the order's date back to it, and the list is empty.
+    <Fact>
+    Public Sub DataCheck_ListsAVoucherDatedBeforeItsOrderAndTheRepairMovesTheOrdersDate()
+        Dim screen = Session.Open("MM91")
+        Dim period = Session.Find(Of AP.AP_PeriodDate)(screen, "AP_PeriodDate1")
+        Dim d1 = period.Date1.ToString("yyyy-MM-dd"), d2 = period.Date2.ToString("yyyy-MM-dd")
+        Exec("DELETE FROM IM_tblEntryItem WHERE RowID = 'T38I5'")
+        Exec("DELETE FROM GA_tblEntry WHERE MRowID = 'T38E5'")
+        Exec("REPLACE INTO MM_tblOrder (MRowID, OrderID, OrderDate, TransID) VALUES ('T38O5', 'T38O-5', '" & d2 & "', 'MO')")
+        Exec("INSERT INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, TransID) VALUES ('T38E5', 'T38E-5', '" & d1 & "', 'ME')")
+        Exec("INSERT INTO IM_tblEntryItem (RowID, MRowID, MOMRowID, ItemID, QtyUM1) VALUES ('T38I5', 'T38E5', 'T38O5', '" & Material & "', 1)")
+        Session.Press(screen, "btnOK")
+        Dim grid = Session.Find(Of GridView)(screen, "dgvList")
+        Assert.Contains(Enumerable.Range(0, grid.RowCount), Function(i) CStr(grid.GetRowCellValue(i, "DocumentID")) = "T38E-5" AndAlso CStr(grid.GetRowCellValue(i, "OrderID")) = "T38O-5")
+        Session.Press(screen, "btnRepair")
+        Assert.Equal(0, grid.RowCount)
+        Assert.Equal({d1}, Rows("SELECT DATE_FORMAT(OrderDate, '%Y-%m-%d') FROM MM_tblOrder WHERE MRowID = 'T38O5'"))
+    End Sub
+
+    ' MNJ: a wage price sheet's price of a product's step becomes that step's wage line in the product's norm, in place of the old one.
+    <Fact>
+    Public Sub NormHRM_PutsTheWagePriceOfAStepIntoTheProductsNorm()
+        Norm()
+        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1) VALUES ('622T38', 'Chi phí nhân công thử')")
+        Exec("INSERT IGNORE INTO CL_tblCostList (CostID, CostName1) VALUES ('T38C', 'Khoản mục thử')")
+        Exec("DELETE FROM YP_tblWagePriceItem WHERE MRowID = 'T38W1'")
+        Exec("REPLACE INTO YP_tblWagePrice (MRowID, TransID, ApplyDate) VALUES ('T38W1', 'YPW', CURDATE())")
+        Exec("INSERT INTO YP_tblWagePriceItem (RowID, MRowID, ItemID, StepID, PriceStd) VALUES ('T38W1I', 'T38W1', '" & Product & "', 'T38ST', 1500)")
+        Exec("INSERT INTO MM_tblNormJ (RowID, MRowID, StepID, StepAmt, IsHRM) VALUES ('T38N1J', 'T38N1', 'T38ST', 1000, 1)")
+        OnDialog(Of MM.MM_frmNormHRM)("MNJ", Sub(f)
+                                                 Session.Find(Of AP.AP_PeriodDate)(f, "AP_PeriodDate1").Date1 = Today.AddDays(-1)
+                                                 Session.Find(Of AP.AP_PeriodDate)(f, "AP_PeriodDate1").Date2 = Today.AddDays(1)
+                                                 Session.Enter(f, "cmbAcctID", "622T38")
+                                                 Session.Enter(f, "cmbCostID", "T38C")
+                                                 Session.Press(f, "btnPrint")
+                                             End Sub)
+        Assert.Equal({"T38ST|622T38|T38C|1500.0000|True"}, Rows("SELECT StepID, AcctID, CostID, StepAmt, IsHRM FROM MM_tblNormJ WHERE MRowID = 'T38N1'"))
+    End Sub
+
+    ' MM80: an order's product line is listed with its steps; a step ticked and saved is kept for the line and shows again.
+    <Fact>
+    Public Sub OrderTrack_KeepsALinesTickedStepAndShowsItAgain()
+        Items()
+        Exec("DELETE FROM MM_tblOrderFtrack WHERE RowID = 'T38F6'")
+        Exec("REPLACE INTO MM_tblOrder (MRowID, OrderID, OrderDate, TransID) VALUES ('T38O6', 'T38O-6', CURDATE(), 'MO')")
+        Exec("REPLACE INTO MM_tblOrderF (RowID, MRowID, FItemID, QtyUM1) VALUES ('T38F6', 'T38O6', '" & Product & "', 20)")
+        Dim screen = Session.Open("MM80")
+        Dim grid = Session.Find(Of GridView)(screen, "dgvDetail")
+        Dim row = Function() Enumerable.Range(0, grid.RowCount).Single(Function(i) CStr(grid.GetRowCellValue(i, "OrderID")) = "T38O-6")
+        Session.Press(screen, "btnGrid")
+        Session.Press(screen, "btnEdit")
+        grid.SetRowCellValue(row(), "Track02", True)
+        grid.SetRowCellValue(row(), "Remark", "Đã cắt")
+        Session.Press(screen, "btnSave")
+        Assert.Equal({"False|True|Đã cắt"}, Rows("SELECT Track01, Track02, Remark FROM MM_tblOrderFtrack WHERE RowID = 'T38F6'"))
+        Assert.True(CBool(grid.GetRowCellValue(row(), "Track02")))
     End Sub
 End Class

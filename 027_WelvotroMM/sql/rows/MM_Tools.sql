@@ -7,3 +7,40 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('MEQ', 'UMID1', 'UMID1', N'ĐVT', 50, 4, 0, '', 4, 0, 0, 0, 1), ('MEQ', 'QtyNorm', 'QtyNorm', N'Định mức', 90, 2, 0, 'N4', 5, 0, 0, 0, 1),
 ('MEQ', 'QtyUM1RQ', 'QtyUM1RQ', N'Cần dùng', 90, 2, 0, 'N2', 6, 0, 1, 0, 1), ('MEQ', 'QtyUM1ST', 'QtyUM1ST', N'Tồn kho', 90, 2, 0, 'N2', 7, 0, 1, 0, 1),
 ('MEQ', 'QtyUM1LK', 'QtyUM1LK', N'Thiếu', 90, 2, 0, 'N2', 8, 0, 1, 0, 1), ('MEQ', 'QtyFItem', 'QtyFItem', N'Đủ làm (SP)', 90, 2, 0, 'N0', 9, 0, 0, 0, 1);
+-- The data check (MM91): vouchers dated before their order.
+INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly, IsCount, IsFilterRow, IsGroupPanel, IsShowFooter) VALUES
+('MM91', N'Kiểm tra dữ liệu', 1, 1, 1, 0, 0);
+INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex, ColBand, IsSum, IsAllowEdit, IsVisible) VALUES
+('MM91', 'OrderID', 'OrderID', N'Lệnh SX/GC', 100, 4, 0, '', 0, 0, 0, 0, 1), ('MM91', 'OrderDate', 'OrderDate', N'Ngày lệnh', 80, 3, 0, '', 1, 0, 0, 0, 1),
+('MM91', 'TransGA', 'TransGA', N'Loại CT', 50, 4, 0, '', 2, 0, 0, 0, 1), ('MM91', 'DocumentID', 'DocumentID', N'Số CT', 100, 4, 0, '', 3, 0, 0, 0, 1),
+('MM91', 'DocumentDate', 'DocumentDate', N'Ngày CT', 80, 3, 0, '', 4, 0, 0, 0, 1), ('MM91', 'DayDiff', 'DayDiff', N'Lệch (ngày)', 70, 2, 0, 'N0', 5, 0, 0, 0, 1);
+-- Following the orders' production (MM80, MOTR): the product lines with their fifteen steps and remark.
+INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly, IsCount, IsFilterRow, IsGroupPanel, IsShowFooter) VALUES
+('MM80', N'Giám sát tiến độ sản xuất', 0, 1, 1, 0, 1), ('MOTR', N'Giám sát tiến độ sản xuất', 0, 1, 1, 0, 1);
+INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex, ColBand, IsSum, IsAllowEdit, IsVisible) VALUES
+('MM80', 'OrderID', 'OrderID', N'Lệnh SX/GC', 100, 4, 0, '', 0, 0, 0, 0, 1), ('MM80', 'OrderDate', 'OrderDate', N'Ngày lệnh', 80, 3, 0, '', 1, 0, 0, 0, 1),
+('MM80', 'ObjectName1', 'ObjectName1', N'Bộ phận/Đơn vị', 160, 4, 0, '', 2, 0, 0, 0, 1), ('MM80', 'FItemID', 'FItemID', N'Sản phẩm', 100, 4, 0, '', 3, 0, 0, 0, 1),
+('MM80', 'ItemName1', 'ItemName1', N'Tên sản phẩm', 200, 4, 0, '', 4, 0, 0, 0, 1), ('MM80', 'FColorID', 'FColorID', N'Màu', 60, 4, 0, '', 5, 0, 0, 0, 1),
+('MM80', 'FSizeID', 'FSizeID', N'Cỡ', 60, 4, 0, '', 6, 0, 0, 0, 1), ('MM80', 'UMID1', 'UMID1', N'ĐVT', 50, 4, 0, '', 7, 0, 0, 0, 1),
+('MM80', 'QtyUM1', 'QtyUM1', N'SL lệnh', 90, 2, 0, 'N2', 8, 0, 1, 0, 1), ('MM80', 'QtyMF', 'QtyMF', N'SL đã nhập', 90, 2, 0, 'N2', 9, 0, 1, 0, 1),
+('MM80', 'Track01', 'Track01', N'B1', 45, 1, 5, '', 10, 0, 0, 1, 1), ('MM80', 'Track02', 'Track02', N'B2', 45, 1, 5, '', 11, 0, 0, 1, 1),
+('MM80', 'Track03', 'Track03', N'B3', 45, 1, 5, '', 12, 0, 0, 1, 1), ('MM80', 'Track04', 'Track04', N'B4', 45, 1, 5, '', 13, 0, 0, 1, 1),
+('MM80', 'Track05', 'Track05', N'B5', 45, 1, 5, '', 14, 0, 0, 1, 1), ('MM80', 'Track06', 'Track06', N'B6', 45, 1, 5, '', 15, 0, 0, 1, 1),
+('MM80', 'Track07', 'Track07', N'B7', 45, 1, 5, '', 16, 0, 0, 1, 1), ('MM80', 'Track08', 'Track08', N'B8', 45, 1, 5, '', 17, 0, 0, 1, 1),
+('MM80', 'Track09', 'Track09', N'B9', 45, 1, 5, '', 18, 0, 0, 1, 1), ('MM80', 'Track10', 'Track10', N'B10', 45, 1, 5, '', 19, 0, 0, 1, 1),
+('MM80', 'Track11', 'Track11', N'B11', 45, 1, 5, '', 20, 0, 0, 1, 1), ('MM80', 'Track12', 'Track12', N'B12', 45, 1, 5, '', 21, 0, 0, 1, 1),
+('MM80', 'Track13', 'Track13', N'B13', 45, 1, 5, '', 22, 0, 0, 1, 1), ('MM80', 'Track14', 'Track14', N'B14', 45, 1, 5, '', 23, 0, 0, 1, 1),
+('MM80', 'Track15', 'Track15', N'B15', 45, 1, 5, '', 24, 0, 0, 1, 1), ('MM80', 'Remark', 'Remark', N'Ghi chú', 200, 4, 0, '', 25, 0, 0, 1, 1),
+('MOTR', 'OrderID', 'OrderID', N'Lệnh SX/GC', 100, 4, 0, '', 0, 0, 0, 0, 1), ('MOTR', 'OrderDate', 'OrderDate', N'Ngày lệnh', 80, 3, 0, '', 1, 0, 0, 0, 1),
+('MOTR', 'ObjectName1', 'ObjectName1', N'Bộ phận/Đơn vị', 160, 4, 0, '', 2, 0, 0, 0, 1), ('MOTR', 'FItemID', 'FItemID', N'Sản phẩm', 100, 4, 0, '', 3, 0, 0, 0, 1),
+('MOTR', 'ItemName1', 'ItemName1', N'Tên sản phẩm', 200, 4, 0, '', 4, 0, 0, 0, 1), ('MOTR', 'FColorID', 'FColorID', N'Màu', 60, 4, 0, '', 5, 0, 0, 0, 1),
+('MOTR', 'FSizeID', 'FSizeID', N'Cỡ', 60, 4, 0, '', 6, 0, 0, 0, 1), ('MOTR', 'UMID1', 'UMID1', N'ĐVT', 50, 4, 0, '', 7, 0, 0, 0, 1),
+('MOTR', 'QtyUM1', 'QtyUM1', N'SL lệnh', 90, 2, 0, 'N2', 8, 0, 1, 0, 1), ('MOTR', 'QtyMF', 'QtyMF', N'SL đã nhập', 90, 2, 0, 'N2', 9, 0, 1, 0, 1),
+('MOTR', 'Track01', 'Track01', N'B1', 45, 1, 5, '', 10, 0, 0, 1, 1), ('MOTR', 'Track02', 'Track02', N'B2', 45, 1, 5, '', 11, 0, 0, 1, 1),
+('MOTR', 'Track03', 'Track03', N'B3', 45, 1, 5, '', 12, 0, 0, 1, 1), ('MOTR', 'Track04', 'Track04', N'B4', 45, 1, 5, '', 13, 0, 0, 1, 1),
+('MOTR', 'Track05', 'Track05', N'B5', 45, 1, 5, '', 14, 0, 0, 1, 1), ('MOTR', 'Track06', 'Track06', N'B6', 45, 1, 5, '', 15, 0, 0, 1, 1),
+('MOTR', 'Track07', 'Track07', N'B7', 45, 1, 5, '', 16, 0, 0, 1, 1), ('MOTR', 'Track08', 'Track08', N'B8', 45, 1, 5, '', 17, 0, 0, 1, 1),
+('MOTR', 'Track09', 'Track09', N'B9', 45, 1, 5, '', 18, 0, 0, 1, 1), ('MOTR', 'Track10', 'Track10', N'B10', 45, 1, 5, '', 19, 0, 0, 1, 1),
+('MOTR', 'Track11', 'Track11', N'B11', 45, 1, 5, '', 20, 0, 0, 1, 1), ('MOTR', 'Track12', 'Track12', N'B12', 45, 1, 5, '', 21, 0, 0, 1, 1),
+('MOTR', 'Track13', 'Track13', N'B13', 45, 1, 5, '', 22, 0, 0, 1, 1), ('MOTR', 'Track14', 'Track14', N'B14', 45, 1, 5, '', 23, 0, 0, 1, 1),
+('MOTR', 'Track15', 'Track15', N'B15', 45, 1, 5, '', 24, 0, 0, 1, 1), ('MOTR', 'Remark', 'Remark', N'Ghi chú', 200, 4, 0, '', 25, 0, 0, 1, 1);
