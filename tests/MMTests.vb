@@ -2,7 +2,7 @@ Imports DevExpress.XtraGrid.Views.Grid
 
 ' MM's production screens as the user drives them: the norm MN (a product's materials), the norm margins MNR, the stock check
 ' MEQ, the clearing of an order's materials MOC, the data check MM91, the wage prices in the norms MNJ, the production follow-up
-' MM80; a move's and a receipt's rules.
+' MM80; a move's and a receipt's rules, the norm's copies and levels.
 <Collection("Program")>
 Public Class MMTests
     Private Const Product = "T38P", Material = "T38M"
@@ -31,14 +31,14 @@ Public Class MMTests
         Return target.GetType().GetField(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic).GetValue(target)
     End Function
 
-    ' A product made here (iItem 7) and its material, in unit CAI; the product's norms cleared.
+    ' A product made here (iItem 7) and its material, in unit CAI; their norms cleared.
     Private Shared Sub Items()
         Exec("INSERT IGNORE INTO CL_tblItemUM (UMID, UMName1) VALUES ('CAI', 'Cái')")
         Exec("REPLACE INTO CL_tblItemList (ItemID, ItemName1, UMID, UMID1, Factor, Factor1, iItem) VALUES ('" & Product & "', 'Áo thử', 'CAI', 'CAI', 1, 1, 7), ('" & Material & "', 'Vải thử', 'CAI', 'CAI', 1, 1, 2)")
         For Each t In {"MM_tblNormM", "MM_tblNormS", "MM_tblNormJ"}
-            Exec("DELETE FROM " & t & " WHERE MRowID IN (SELECT n.MRowID FROM MM_tblNorm n WHERE n.FItemID = '" & Product & "')")
+            Exec("DELETE FROM " & t & " WHERE MRowID IN (SELECT n.MRowID FROM MM_tblNorm n WHERE n.FItemID IN ('" & Product & "', '" & Material & "'))")
         Next
-        Exec("DELETE FROM MM_tblNorm WHERE FItemID = '" & Product & "'")
+        Exec("DELETE FROM MM_tblNorm WHERE FItemID IN ('" & Product & "', '" & Material & "')")
         JS_dtItem = Nothing : JS_dtUnit = Nothing
     End Sub
 
@@ -177,8 +177,8 @@ Public Class MMTests
         Assert.Equal({Product & "|False|4.0000", Material & "|True|0.2000"}, receipt.ItemFData.Rows.Cast(Of DataRow).Select(Function(r) r("FItemID") & "|" & CStr(r("IsScrap")) & "|" & CDec(r("QtyUM1")).ToString("0.0000")))
     End Sub
 
-    ' Opens a menu code whose screen is a dialog, does work on it and closes it.
-    Private Shared Sub OnDialog(Of T As Form)(code As String, work As Action(Of T))
+    ' Does work on the dialog that open shows, then closes it.
+    Private Shared Sub OnDialog(Of T As Form)(open As Action, work As Action(Of T))
         Dim failed As Exception = Nothing
         Dim timer As New Timer With {.Interval = 100}
         AddHandler timer.Tick, Sub()
@@ -193,12 +193,7 @@ Public Class MMTests
                                    f.DialogResult = DialogResult.Cancel
                                End Sub
         timer.Start()
-        For Each old In Application.OpenForms.OfType(Of frmMain).ToArray()
-            old.Dispose()
-        Next
-        Dim main As New frmMain
-        main.Show()
-        AP.AP_Menu.MenuMdi(New JS_MenuAllow With {.MenuID = code})
+        open()
         timer.Dispose()
         If failed IsNot Nothing Then Throw failed
     End Sub
@@ -232,7 +227,12 @@ Public Class MMTests
         Exec("REPLACE INTO YP_tblWagePrice (MRowID, TransID, ApplyDate) VALUES ('T38W1', 'YPW', CURDATE())")
         Exec("INSERT INTO YP_tblWagePriceItem (RowID, MRowID, ItemID, StepID, PriceStd) VALUES ('T38W1I', 'T38W1', '" & Product & "', 'T38ST', 1500)")
         Exec("INSERT INTO MM_tblNormJ (RowID, MRowID, StepID, StepAmt, IsHRM) VALUES ('T38N1J', 'T38N1', 'T38ST', 1000, 1)")
-        OnDialog(Of MM.MM_frmNormHRM)("MNJ", Sub(f)
+        For Each old In Application.OpenForms.OfType(Of frmMain).ToArray()
+            old.Dispose()
+        Next
+        Dim main As New frmMain
+        main.Show()
+        OnDialog(Of MM.MM_frmNormHRM)(Sub() AP.AP_Menu.MenuMdi(New JS_MenuAllow With {.MenuID = "MNJ"}), Sub(f)
                                                  Session.Find(Of AP.AP_PeriodDate)(f, "AP_PeriodDate1").Date1 = Today.AddDays(-1)
                                                  Session.Find(Of AP.AP_PeriodDate)(f, "AP_PeriodDate1").Date2 = Today.AddDays(1)
                                                  Session.Enter(f, "cmbAcctID", "622T38")
@@ -259,5 +259,48 @@ Public Class MMTests
         Session.Press(screen, "btnSave")
         Assert.Equal({"False|True|Đã cắt"}, Rows("SELECT Track01, Track02, Remark FROM MM_tblOrderFtrack WHERE RowID = 'T38F6'"))
         Assert.True(CBool(grid.GetRowCellValue(row(), "Track02")))
+    End Sub
+
+    ' MN's tools: the material page's Tool button shows them, and the tree's approval approves every version of the product.
+    <Fact>
+    Public Sub Norm_ToolsApproveEveryVersionOfTheProduct()
+        Norm()
+        Exec("UPDATE MM_tblNorm SET iApp = 1 WHERE MRowID = 'T38N1'")
+        Exec("INSERT INTO MM_tblNorm (MRowID, FItemID, FColorID, VerID, VerDate1, iApp) VALUES ('T38N2', '" & Product & "', 'T38R', 'SX', CURDATE(), 1)")
+        Dim screen = Session.Open("MN")
+        Dim list = Session.Find(Of DevExpress.XtraGrid.Views.BandedGrid.BandedGridView)(screen, "dgbList")
+        list.FocusedRowHandle = Enumerable.Range(0, list.RowCount).First(Function(i) CStr(list.GetRowCellValue(i, "FItemID")) = Product)
+        Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabList")
+        tabs.SelectedTabPage = Session.Find(Of DevExpress.XtraTab.XtraTabPage)(screen, "pageItem")
+        Application.DoEvents()
+        Dim detail = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabDetail")
+        detail.GetType().GetMethod("RaiseHeaderButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(detail, {detail.CustomHeaderButtons(0)})
+        Application.DoEvents()
+        Session.Press(screen, "btnAP")
+        Assert.Equal({"3", "3"}, Rows("SELECT iApp FROM MM_tblNorm WHERE FItemID = '" & Product & "'"))
+    End Sub
+
+    ' A version copied to another colour takes its header and lines under a new key; its material of the version's own colour takes
+    ' the new colour, and the level of each item follows the norms that take it (a material 1, a material of that material 2).
+    <Fact>
+    Public Sub NormCopy_GivesAVersionToAnotherColourAndLevelsFollowTheNorms()
+        Norm()
+        Exec("UPDATE MM_tblNorm SET FColorID = 'T38W' WHERE MRowID = 'T38N1'")
+        Exec("UPDATE MM_tblNormM SET MColorID = 'T38W' WHERE RowID = 'T38N1M'")
+        OnDialog(Of MM.MM_frmNormCopy2Color)(Sub()
+                                                 Dim copy As New MM.MM_frmNormCopy2Color With {.MenuAllow = New JS_MenuAllow With {.MenuID = "MN"}, .MRowID = "T38N1",
+                                                     .ItemID = Product, .ColorID = "T38W", .SizeID = ""}
+                                                 copy.ShowDialog()
+                                             End Sub, Sub(f)
+                                                          Session.Enter(f, "txtID", "T38R")
+                                                          Session.Press(f, "btnPrint")
+                                                      End Sub)
+        Assert.Equal({"T38R|T38M|T38R|2.500000|1"}, Rows("SELECT n.FColorID, m.MItemID, m.MColorID, m.QtyUM1, n.iApp FROM MM_tblNorm n JOIN MM_tblNormM m ON m.MRowID = n.MRowID WHERE n.FItemID = '" & Product & "' AND n.MRowID <> 'T38N1'"))
+
+        Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1, iItem) VALUES ('T38Y', 'Sợi thử', 2)")
+        Exec("INSERT INTO MM_tblNorm (MRowID, FItemID, VerID) VALUES ('T38N3', '" & Material & "', 'SX')")
+        Exec("INSERT INTO MM_tblNormM (RowID, MRowID, MItemID, QtyUM1) VALUES ('T38N3M', 'T38N3', 'T38Y', 1)")
+        Assert.True(New MM.MM_clsNorm().NormLevel(Product))
+        Assert.Equal({Product & "|0", Material & "|1", "T38Y|2"}, Rows("SELECT ItemID, iLevel FROM CL_tblItemList WHERE ItemID IN ('" & Product & "', '" & Material & "', 'T38Y') ORDER BY iLevel"))
     End Sub
 End Class

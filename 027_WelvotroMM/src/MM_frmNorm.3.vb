@@ -173,4 +173,121 @@ Partial Public Class MM_frmNorm
         End If
     End Function
 
+#Region "Tools"
+
+    ''' <summary>
+    ''' The material page's "Tool" header button shows or hides the tools flyout.
+    ''' </summary>
+    Private Sub tabDetail_CustomHeaderButtonClick(sender As Object, e As DevExpress.XtraTab.ViewInfo.CustomHeaderButtonEventArgs) Handles tabDetail.CustomHeaderButtonClick
+        If Not "Tool".Equals(CType(e.Button, DevExpress.XtraEditors.Controls.EditorButton).Tag) Then Exit Sub
+        If flpTools.IsPopupOpen Then
+            flpTools.HidePopup()
+        Else
+            flpTools.ShowPopup()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Approves every version in the product's tree, then reloads the tree.
+    ''' </summary>
+    Private Sub btnAP_Click(sender As Object, e As EventArgs) Handles btnAP.Click
+        If iStatus <> 1 Then Exit Sub
+        For i = 0 To List.TreeList.Rows.Count - 1
+            If CStr(List.TreeList.Rows(i)("MRowID")) = "" Then Continue For
+            List.TreeBind.Position = i
+            If Not List.TreeApp() Then Exit Sub
+        Next
+        TreeList()
+        JS_Funs.JS_ShowAlert(Me, "Đã thực hiện xong.", "Thông báo . . .")
+    End Sub
+
+    ''' <summary>
+    ''' Takes the lines of another norm of the product's item group into the version being entered, as new lines.
+    ''' </summary>
+    Private Sub btnCopy1_Click(sender As Object, e As EventArgs) Handles btnCopy1.Click
+        If iStatus < 2 Then Exit Sub
+        With New MM_frmNormCopy1Norm With {.MenuAllow = MenuAllow, .ItemGrpID = CStr(List.TreePosition()("ItemGrpID"))}
+            If .ShowDialog(Me) <> DialogResult.OK OrElse .MNMRowID = "" Then Exit Sub
+            DetailLoad(.MNMRowID)
+        End With
+        For Each t In {DetailM.DataList, DetailS.DataList, DetailJ.DataList}
+            For Each r As DataRow In t.Rows
+                r("RowID") = ""
+            Next
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Copies the version on screen to the products picked in the dialog.
+    ''' </summary>
+    Private Sub btnCopy2_Click(sender As Object, e As EventArgs) Handles btnCopy2.Click
+        If iStatus <> 1 OrElse txtTRowID.Text = "" Then Exit Sub
+        With New MM_frmNormCopy2Norm With {.MenuAllow = MenuAllow, .Row = List.TreePosition()}
+            If .ShowDialog(Me) = DialogResult.OK Then JS_Funs.JS_ShowAlert(Me, "Đã thực hiện xong.", "Thông báo . . .")
+        End With
+    End Sub
+
+    ''' <summary>
+    ''' Copies the version on screen (or every version of its colour) to the colours picked in the dialog.
+    ''' </summary>
+    Private Sub btnColorCopy_Click(sender As Object, e As EventArgs) Handles btnColorCopy.Click
+        If iStatus <> 1 OrElse txtTRowID.Text = "" Then Exit Sub
+        With New MM_frmNormCopy2Color With {.MenuAllow = MenuAllow, .MRowID = txtTRowID.Text, .ItemID = txtFItemID.Text,
+                                            .ColorID = cmbFColorID.Text, .SizeID = cmbFSizeID.Text}
+            If .ShowDialog(Me) = DialogResult.OK Then TreeList()
+        End With
+    End Sub
+
+    ''' <summary>
+    ''' Copies the version on screen (or every version of its size) to the sizes picked in the dialog.
+    ''' </summary>
+    Private Sub btnSizeCopy_Click(sender As Object, e As EventArgs) Handles btnSizeCopy.Click
+        If iStatus <> 1 OrElse txtTRowID.Text = "" Then Exit Sub
+        With New MM_frmNormCopy2Size With {.MenuAllow = MenuAllow, .MRowID = txtTRowID.Text, .ItemID = txtFItemID.Text,
+                                           .ColorID = cmbFColorID.Text, .SizeID = cmbFSizeID.Text}
+            If .ShowDialog(Me) = DialogResult.OK Then TreeList()
+        End With
+    End Sub
+
+    ''' <summary>
+    ''' Copies the focused saved material line to the versions picked in the dialog.
+    ''' </summary>
+    Private Sub btnRowCopy_Click(sender As Object, e As EventArgs) Handles btnRowCopy.Click
+        If iStatus <> 1 Then Exit Sub
+        Dim row As DataRow = dgvItemM.GetFocusedDataRow()
+        If row Is Nothing OrElse CStr(row("RowID")) = "" Then Exit Sub
+        With New MM_frmNormCopy1Row With {.MenuAllow = MenuAllow, .Row = row, .FItemID = txtFItemID.Text}
+            If .ShowDialog(Me) = DialogResult.OK Then JS_Funs.JS_ShowAlert(Me, "Đã thực hiện xong.", "Thông báo . . .")
+        End With
+    End Sub
+
+    ''' <summary>
+    ''' Adds a material line for each item picked from the item list.
+    ''' </summary>
+    Private Sub btnMulti_Click(sender As Object, e As EventArgs) Handles btnMulti.Click
+        If iStatus < 2 Then Exit Sub
+        Dim listed As New AP.CZ_clsPrintListed With {.MenuID = MenuAllow.MenuID, .ListID = "CLI", .FilterID = "CLI", .Except = "(IsLocked=0)"}
+        With New AP.AP_frmPrintListed With {.Listed = listed}
+            If .ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+        End With
+        Dim picked = listed.DataList.Rows.Cast(Of DataRow).Where(Function(r) CBool(r("IsSelected"))).Concat(listed.SelectedRows)
+        For Each id In picked.Select(Function(r) CStr(r("PrintID"))).Distinct()
+            DetailM.DataNewRow()
+            dgvItemM.SetRowCellValue(DetailM.DataList.Rows.Count - 1, "MItemID", id)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Takes the material lines of an Excel sheet (template MND.xlsx) in place of the version's lines.
+    ''' </summary>
+    Private Sub btnExcel_Click(sender As Object, e As EventArgs) Handles btnExcel.Click
+        If iStatus < 2 Then Exit Sub
+        With New AP_ImportExcel With {.Excel = MenuAllow.MenuID & "D.xlsx"}
+            If .ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+        End With
+        DetailM.Excel_Load()
+        dgcItemM.DataSource = DetailM.DataList
+    End Sub
+#End Region
+
 End Class
