@@ -303,4 +303,19 @@ Public Class MMTests
         Assert.True(New MM.MM_clsNorm().NormLevel(Product))
         Assert.Equal({Product & "|0", Material & "|1", "T38Y|2"}, Rows("SELECT ItemID, iLevel FROM CL_tblItemList WHERE ItemID IN ('" & Product & "', '" & Material & "', 'T38Y') ORDER BY iLevel"))
     End Sub
+
+    ' A receipt takes from its order what the order still has to receive: 20 ordered, 8 received by another receipt, 12 left.
+    <Fact>
+    Public Sub Receipt_TakesWhatItsOrderStillHasToReceive()
+        Items()
+        Exec("DELETE FROM MM_tblProductF WHERE MOMRowID = 'T38O7'")
+        Exec("REPLACE INTO MM_tblOrder (MRowID, OrderID, OrderDate, TransID) VALUES ('T38O7', 'T38O-7', CURDATE(), 'MO')")
+        Exec("REPLACE INTO MM_tblOrderF (RowID, MRowID, FItemID, QtyUM1) VALUES ('T38F7', 'T38O7', '" & Product & "', 20)")
+        Exec("INSERT INTO MM_tblProductF (RowID, MRowID, MOMRowID, FItemID, QtyUM1) VALUES ('T38P7', 'T38R7', 'T38O7', '" & Product & "', 8)")
+        Dim receipt As New MM.MM_clsProduct With {.Trans = New JS_clsTrans With {.TransID = "MF"}, .SessionID = "T38O-7"}
+        receipt.ListLoad(" WHERE 1 = 0")
+        receipt.ItemFLoad(False)
+        receipt.ItemMOF_Get()
+        Assert.Equal({Product & "|T38O-7|12.0000"}, receipt.ItemFData.Rows.Cast(Of DataRow).Select(Function(r) r("FItemID") & "|" & r("MOID") & "|" & CDec(r("QtyUM1")).ToString("0.0000")))
+    End Sub
 End Class
