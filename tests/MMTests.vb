@@ -318,4 +318,26 @@ Public Class MMTests
         receipt.ItemMOF_Get()
         Assert.Equal({Product & "|T38O-7|12.0000"}, receipt.ItemFData.Rows.Cast(Of DataRow).Select(Function(r) r("FItemID") & "|" & r("MOID") & "|" & CDec(r("QtyUM1")).ToString("0.0000")))
     End Sub
+
+    ' An issue to an order takes what the order's material line still lacks: 10 set, 4 issued by an earlier issue (posted out of its
+    ' store), 6 left; a return takes what the order holds, the 4.
+    <Fact>
+    Public Sub MaterialIssue_TakesWhatTheOrderStillLacksAndAReturnWhatItHolds()
+        Items()
+        For Each t In {"IM_tblEntryItem", "IM_tblMoveItem"}
+            Exec("DELETE FROM " & t & " WHERE MRowID = 'T38E8'")
+        Next
+        Exec("REPLACE INTO MM_tblOrder (MRowID, OrderID, OrderDate, TransID) VALUES ('T38O8', 'T38O-8', CURDATE(), 'MO')")
+        Exec("REPLACE INTO MM_tblOrderM (RowID, MRowID, MItemID, QtyUM1) VALUES ('T38M8', 'T38O8', '" & Material & "', 10)")
+        Exec("REPLACE INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, TransID) VALUES ('T38E8', 'T38E-8', CURDATE(), 'ME')")
+        Exec("INSERT INTO IM_tblMoveItem (RowID, MRowID, MOMRowID, ItemID, StoreID1, QtyUM1) VALUES ('T38V8', 'T38E8', 'T38O8', '" & Material & "', 'K1', 4)")
+        Exec("CALL IM_spMove_Post('T38E8', 'ME')")
+        For Each c In {New With {.TransID = "ME", .Qty = 6D}, New With {.TransID = "MI", .Qty = 4D}}
+            Dim issue As New MM.MM_clsMaterial With {.Trans = New JS_clsTrans With {.TransID = c.TransID}, .SessionID = "T38O-8"}
+            issue.ListLoad(" WHERE 1 = 0")
+            issue.ItemLoad(False)
+            issue.ItemMO_Get()
+            Assert.Equal({Material & "|" & c.Qty.ToString("0.0000")}, issue.ItemData.Rows.Cast(Of DataRow).Select(Function(r) r("ItemID") & "|" & CDec(r("QtyUM1")).ToString("0.0000")))
+        Next
+    End Sub
 End Class

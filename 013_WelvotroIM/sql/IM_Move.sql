@@ -94,7 +94,8 @@ BEGIN
     DEALLOCATE PREPARE IM_stmt;
 END //
 
--- Writes the stock lines of transfer MRowID from its move lines.
+-- Writes the stock lines of transfer MRowID from its move lines; MM's issues to orders (ME, OE) go out of StoreID1, its returns
+-- from orders (MI, OI) come into StoreID2, else StoreID1.
 CREATE PROCEDURE IM_spMove_Post(IN MRowID VARCHAR(20), IN TransID VARCHAR(10))
 BEGIN
     DELETE i FROM IM_tblEntryItem i WHERE i.MRowID = MRowID;
@@ -102,12 +103,15 @@ BEGIN
            QtyUM1, QtyUM2, QtyUM3, CostAmt, StoreID, LocalID, IvmAcctID, OffAcctID, IsFixed, IsScale, IdentityID, RdRowID, Remark1, Remark2,
            ViewF3ID, IsInput, iRow)
     SELECT CONCAT(LEFT(m.RowID, 18), '.', d.IsInput), m.MRowID, m.SOMRowID, m.MPMRowID, m.MOMRowID, m.IRSRowID, m.SODRowID, m.ItemID, m.ColorID,
-           m.SizeID, m.AbcID, m.LotID, m.QtyUM1, m.QtyUM2, m.QtyUM3, m.CostAmt, IF(d.IsInput, m.StoreID2, m.StoreID1),
-           IF(d.IsInput, m.LocalID2, m.LocalID1), m.IvmAcctID, m.IvmAcctID, m.IsFixed, m.IsScale, m.IdentityID, m.RdRowID, m.Remark1, m.Remark2,
+           m.SizeID, m.AbcID, m.LotID, m.QtyUM1, m.QtyUM2, m.QtyUM3, m.CostAmt,
+           IF(d.IsInput AND (m.StoreID2 <> '' OR TransID NOT IN ('MI', 'OI')), m.StoreID2, m.StoreID1),
+           IF(d.IsInput AND (m.StoreID2 <> '' OR TransID NOT IN ('MI', 'OI')), m.LocalID2, m.LocalID1), m.IvmAcctID, m.IvmAcctID, m.IsFixed,
+           m.IsScale, m.IdentityID, m.RdRowID, m.Remark1, m.Remark2,
            m.ViewF3ID, d.IsInput, m.iRow
       FROM IM_tblMoveItem m
       JOIN (SELECT 0 AS IsInput UNION ALL SELECT 1) d
-        ON (d.IsInput = 0 AND IFNULL(TransID, '') IN ('IT', 'IX')) OR (d.IsInput = 1 AND IFNULL(TransID, '') IN ('IT', 'IN'))
+        ON (d.IsInput = 0 AND IFNULL(TransID, '') IN ('IT', 'IX', 'ME', 'OE'))
+        OR (d.IsInput = 1 AND IFNULL(TransID, '') IN ('IT', 'IN', 'MI', 'OI'))
      WHERE m.MRowID = MRowID AND m.ItemID <> '';
 END //
 

@@ -58,3 +58,12 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('OO2MF', 'FColorID', 'FColorID', N'Màu', 60, 4, 0, '', 4, 0, 0, 0, 1), ('OO2MF', 'FSizeID', 'FSizeID', N'Cỡ', 60, 4, 0, '', 5, 0, 0, 0, 1),
 ('OO2MF', 'UMID1', 'UMID1', N'ĐVT', 50, 4, 0, '', 6, 0, 0, 0, 1), ('OO2MF', 'QtyUM1MO', 'QtyUM1MO', N'SL lệnh', 90, 2, 0, 'N2', 7, 0, 1, 0, 1),
 ('OO2MF', 'QtyUM1MF', 'QtyUM1MF', N'SL đã nhập', 90, 2, 0, 'N2', 8, 0, 1, 0, 1), ('OO2MF', 'QtyUM1', 'QtyUM1', N'SL còn lại', 90, 2, 0, 'N2', 9, 0, 1, 0, 1);
+-- The order lines an issue to or a return from orders takes (MM_frmMaterialGMO: MO2ME).
+INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly, IsCount, IsFilterRow, IsGroupPanel, IsShowFooter) VALUES
+('MO2ME', N'Lệnh SX/GC: nguyên liệu còn phải xuất', 1, 1, 1, 0, 1);
+INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex, ColBand, IsSum, IsAllowEdit, IsVisible) VALUES
+('MO2ME', 'MOID', 'MOID', N'Lệnh SX/GC', 100, 4, 0, '', 0, 0, 0, 0, 1), ('MO2ME', 'ItemID', 'ItemID', N'Nguyên liệu', 100, 4, 0, '', 1, 0, 0, 0, 1),
+('MO2ME', 'ItemName1', 'ItemName1', N'Tên nguyên liệu', 200, 4, 0, '', 2, 0, 0, 0, 1), ('MO2ME', 'ColorID', 'ColorID', N'Màu', 60, 4, 0, '', 3, 0, 0, 0, 1),
+('MO2ME', 'SizeID', 'SizeID', N'Cỡ', 60, 4, 0, '', 4, 0, 0, 0, 1), ('MO2ME', 'UMID1', 'UMID1', N'ĐVT', 50, 4, 0, '', 5, 0, 0, 0, 1),
+('MO2ME', 'QtyUM1MO', 'QtyUM1MO', N'SL lệnh', 90, 2, 0, 'N2', 6, 0, 1, 0, 1), ('MO2ME', 'QtyUM1ME', 'QtyUM1ME', N'SL đã xuất', 90, 2, 0, 'N2', 7, 0, 1, 0, 1),
+('MO2ME', 'QtyUM1', 'QtyUM1', N'SL còn lại', 90, 2, 0, 'N2', 8, 0, 1, 0, 1);
