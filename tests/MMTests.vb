@@ -320,9 +320,9 @@ Public Class MMTests
     End Sub
 
     ' An issue to an order takes what the order's material line still lacks: 10 set, 4 issued by an earlier issue (posted out of its
-    ' store), 6 left; a return takes what the order holds, the 4.
+    ' store), 6 left; a return takes what the order holds, the 4, and so does a move out of the order.
     <Fact>
-    Public Sub MaterialIssue_TakesWhatTheOrderStillLacksAndAReturnWhatItHolds()
+    Public Sub MaterialIssue_TakesWhatTheOrderStillLacksAndAReturnOrMoveWhatItHolds()
         Items()
         For Each t In {"IM_tblEntryItem", "IM_tblMoveItem"}
             Exec("DELETE FROM " & t & " WHERE MRowID = 'T38E8'")
@@ -339,5 +339,10 @@ Public Class MMTests
             issue.ItemMO_Get()
             Assert.Equal({Material & "|" & c.Qty.ToString("0.0000")}, issue.ItemData.Rows.Cast(Of DataRow).Select(Function(r) r("ItemID") & "|" & CDec(r("QtyUM1")).ToString("0.0000")))
         Next
+        Dim move As New MM.MM_clsMove With {.Trans = New JS_clsTrans With {.TransID = "MM"}, .SessionID = "T38O-8"}
+        move.ListLoad(" WHERE 1 = 0")
+        move.ItemLoad(False)
+        move.ItemMO_Get()
+        Assert.Equal({Material & "|T38O-8|4.0000"}, move.ItemData.Rows.Cast(Of DataRow).Select(Function(r) r("MItemID") & "|" & r("MOID1") & "|" & CDec(r("QtyUM1")).ToString("0.0000")))
     End Sub
 End Class
