@@ -345,4 +345,19 @@ Public Class MMTests
         move.ItemMO_Get()
         Assert.Equal({Material & "|T38O-8|4.0000"}, move.ItemData.Rows.Cast(Of DataRow).Select(Function(r) r("MItemID") & "|" & r("MOID1") & "|" & CDec(r("QtyUM1")).ToString("0.0000")))
     End Sub
+
+    ' An order takes from a plan what the plan's line still lacks in orders: 50 planned, 20 ordered by another order, 30 left.
+    <Fact>
+    Public Sub Order_TakesWhatThePlanStillLacksInOrders()
+        Items()
+        Exec("DELETE FROM MM_tblOrderF WHERE MPMRowID = 'T38P9'")
+        Exec("REPLACE INTO MM_tblMaster (MRowID, MasterID, MasterDate) VALUES ('T38P9', 'T38P-9', CURDATE())")
+        Exec("REPLACE INTO MM_tblMasterR (RowID, MRowID, ItemID, QtyUM1) VALUES ('T38R9', 'T38P9', '" & Product & "', 50)")
+        Exec("INSERT INTO MM_tblOrderF (RowID, MRowID, MPMRowID, FItemID, QtyUM1) VALUES ('T38F9', 'T38O9', 'T38P9', '" & Product & "', 20)")
+        Dim order As New MM.MM_clsOrder With {.Trans = New JS_clsTrans With {.TransID = "MO"}, .SessionID = "T38P-9"}
+        order.ListLoad(" WHERE 1 = 0")
+        order.ItemFLoad(False)
+        order.ItemMP_Get()
+        Assert.Equal({Product & "|T38P9|30.0000"}, order.ItemFData.Rows.Cast(Of DataRow).Select(Function(r) r("FItemID") & "|" & r("MPMRowID") & "|" & CDec(r("QtyUM1")).ToString("0.0000")))
+    End Sub
 End Class

@@ -67,3 +67,19 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('MO2ME', 'SizeID', 'SizeID', N'Cỡ', 60, 4, 0, '', 4, 0, 0, 0, 1), ('MO2ME', 'UMID1', 'UMID1', N'ĐVT', 50, 4, 0, '', 5, 0, 0, 0, 1),
 ('MO2ME', 'QtyUM1MO', 'QtyUM1MO', N'SL lệnh', 90, 2, 0, 'N2', 6, 0, 1, 0, 1), ('MO2ME', 'QtyUM1ME', 'QtyUM1ME', N'SL đã xuất', 90, 2, 0, 'N2', 7, 0, 1, 0, 1),
 ('MO2ME', 'QtyUM1', 'QtyUM1', N'SL còn lại', 90, 2, 0, 'N2', 8, 0, 1, 0, 1);
+-- The plan lines (MP2MO) and sales order lines (SO2MO) an order takes.
+INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly, IsCount, IsFilterRow, IsGroupPanel, IsShowFooter) VALUES ('MP2MO', N'Kế hoạch: sản phẩm còn phải lập lệnh', 1, 1, 1, 0, 1);
+INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex, ColBand, IsSum, IsAllowEdit, IsVisible) VALUES
+('MP2MO', 'MPID', 'MPID', N'Kế hoạch', 100, 4, 0, '', 0, 0, 0, 0, 1), ('MP2MO', 'FItemID', 'FItemID', N'Sản phẩm', 100, 4, 0, '', 1, 0, 0, 0, 1),
+('MP2MO', 'ItemName1', 'ItemName1', N'Tên sản phẩm', 200, 4, 0, '', 2, 0, 0, 0, 1), ('MP2MO', 'FColorID', 'FColorID', N'Màu', 60, 4, 0, '', 3, 0, 0, 0, 1),
+('MP2MO', 'FSizeID', 'FSizeID', N'Cỡ', 60, 4, 0, '', 4, 0, 0, 0, 1), ('MP2MO', 'VerID', 'VerID', N'Phiên bản', 60, 4, 0, '', 5, 0, 0, 0, 1),
+('MP2MO', 'UMID1', 'UMID1', N'ĐVT', 50, 4, 0, '', 6, 0, 0, 0, 1), ('MP2MO', 'QtyUM1MP', 'QtyUM1MP', N'SL kế hoạch', 90, 2, 0, 'N2', 7, 0, 1, 0, 1),
+('MP2MO', 'QtyUM1MO', 'QtyUM1MO', N'SL đã lập lệnh', 90, 2, 0, 'N2', 8, 0, 1, 0, 1), ('MP2MO', 'QtyUM1', 'QtyUM1', N'SL còn lại', 90, 2, 0, 'N2', 9, 0, 1, 0, 1),
+('MP2MO', 'DevDate', 'DevDate', N'Ngày giao', 80, 3, 0, '', 10, 0, 0, 0, 1);
+INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly, IsCount, IsFilterRow, IsGroupPanel, IsShowFooter) VALUES ('SO2MO', N'Đơn hàng: sản phẩm còn phải lập lệnh', 1, 1, 1, 0, 1);
+INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex, ColBand, IsSum, IsAllowEdit, IsVisible) VALUES
+('SO2MO', 'SOID', 'SOID', N'Đơn hàng', 100, 4, 0, '', 0, 0, 0, 0, 1), ('SO2MO', 'ItemID', 'ItemID', N'Sản phẩm', 100, 4, 0, '', 1, 0, 0, 0, 1),
+('SO2MO', 'ItemName1', 'ItemName1', N'Tên sản phẩm', 200, 4, 0, '', 2, 0, 0, 0, 1), ('SO2MO', 'ColorID', 'ColorID', N'Màu', 60, 4, 0, '', 3, 0, 0, 0, 1),
+('SO2MO', 'SizeID', 'SizeID', N'Cỡ', 60, 4, 0, '', 4, 0, 0, 0, 1), ('SO2MO', 'UMID1', 'UMID1', N'ĐVT', 50, 4, 0, '', 5, 0, 0, 0, 1),
+('SO2MO', 'QtyUM1', 'QtyUM1', N'SL đơn hàng', 90, 2, 0, 'N2', 6, 0, 1, 0, 1), ('SO2MO', 'QtyUM1MO', 'QtyUM1MO', N'SL đã lập lệnh', 90, 2, 0, 'N2', 7, 0, 1, 0, 1),
+('SO2MO', 'QtyUM1RM', 'QtyUM1RM', N'SL còn lại', 90, 2, 0, 'N2', 8, 0, 1, 0, 1), ('SO2MO', 'DevDate', 'DevDate', N'Ngày giao', 80, 3, 0, '', 9, 0, 0, 0, 1);
