@@ -360,4 +360,28 @@ Public Class MMTests
         order.ItemMP_Get()
         Assert.Equal({Product & "|T38P9|30.0000"}, order.ItemFData.Rows.Cast(Of DataRow).Select(Function(r) r("FItemID") & "|" & r("MPMRowID") & "|" & CDec(r("QtyUM1")).ToString("0.0000")))
     End Sub
+
+    ' A request takes from a plan what the plan's line still lacks in requests (50 planned, 15 requested: 35), and an order takes from a
+    ' request what it still lacks in orders (15 requested, 5 ordered: 10).
+    <Fact>
+    Public Sub Request_TakesWhatThePlanStillLacksAndAnOrderWhatTheRequestLacks()
+        Items()
+        Exec("DELETE FROM MM_tblRequireItem WHERE MPMRowID = 'T38P10'")
+        Exec("DELETE FROM MM_tblOrderF WHERE MRMRowID = 'T38Q10'")
+        Exec("REPLACE INTO MM_tblMaster (MRowID, MasterID, MasterDate) VALUES ('T38P10', 'T38P-10', CURDATE())")
+        Exec("REPLACE INTO MM_tblMasterR (RowID, MRowID, ItemID, QtyUM1) VALUES ('T38R10', 'T38P10', '" & Product & "', 50)")
+        Exec("REPLACE INTO MM_tblRequire (MRowID, RequireID, RequireDate, TransID) VALUES ('T38Q10', 'T38Q-10', CURDATE(), 'MR')")
+        Exec("INSERT INTO MM_tblRequireItem (RowID, MRowID, MPMRowID, FItemID, QtyUM1) VALUES ('T38I10', 'T38Q10', 'T38P10', '" & Product & "', 15)")
+        Exec("INSERT INTO MM_tblOrderF (RowID, MRowID, MRMRowID, FItemID, QtyUM1) VALUES ('T38F10', 'T38O10', 'T38Q10', '" & Product & "', 5)")
+        Dim request As New MM.MM_clsRequire With {.Trans = New JS_clsTrans With {.TransID = "MR"}, .SessionID = "T38P-10"}
+        request.ListLoad(" WHERE 1 = 0")
+        request.ItemLoad(False)
+        request.ItemMP_Get()
+        Assert.Equal({Product & "|35.0000"}, request.ItemData.Rows.Cast(Of DataRow).Select(Function(r) r("FItemID") & "|" & CDec(r("QtyUM1")).ToString("0.0000")))
+        Dim order As New MM.MM_clsOrder With {.Trans = New JS_clsTrans With {.TransID = "MO"}, .SessionID = "T38Q-10"}
+        order.ListLoad(" WHERE 1 = 0")
+        order.ItemFLoad(False)
+        order.ItemMR_Get("MR")
+        Assert.Equal({Product & "|T38Q10|10.0000"}, order.ItemFData.Rows.Cast(Of DataRow).Select(Function(r) r("FItemID") & "|" & r("MRMRowID") & "|" & CDec(r("QtyUM1")).ToString("0.0000")))
+    End Sub
 End Class

@@ -370,11 +370,24 @@ BEGIN
      ORDER BY t.iRow;
 END //
 
--- The same against production/outsourcing requests (MRMRowID): MM keeps no request lines yet, so no product is over.
+-- The same against production/outsourcing requests (MRMRowID): the request line's quantity less what the other orders hold of it.
 CREATE PROCEDURE MM_spOrderF_Over2(IN SessionID VARCHAR(20), IN TransID VARCHAR(10), IN MRowID VARCHAR(20))
 BEGIN
-    SELECT '' AS MRID, '' AS FItemID, '' AS ItemName1, '' AS FColorID, '' AS FSizeID, '' AS UMID1, 0.0 AS QtyUM1MR, 0.0 AS QtyUM1MO,
-           0.0 AS QtyUM1 FROM DUAL WHERE FALSE;
+    DECLARE vPer DECIMAL(18,4) DEFAULT IF(TransID = 'MO', IFNULL((SELECT s.OverMO FROM MM_tblSetup s LIMIT 1), 0),
+                                                          IFNULL((SELECT s.OverOO FROM OM_tblSetup s LIMIT 1), 0));
+    SELECT q.MRID, q.FItemID, IFNULL(c.ItemName1, '') AS ItemName1, q.FColorID, q.FSizeID, IFNULL(c.UMID1, '') AS UMID1, q.QtyUM1MR,
+           q.QtyUM1MO, q.QtyUM1
+      FROM (SELECT h.RequireID AS MRID, t.FItemID, t.FColorID, t.FSizeID, SUM(t.QtyUM1) AS QtyUM1,
+                   (SELECT IFNULL(SUM(i.QtyUM1), 0) FROM MM_tblRequireItem i
+                     WHERE i.MRowID = t.MRMRowID AND i.FItemID = t.FItemID AND i.FColorID = t.FColorID AND i.FSizeID = t.FSizeID) AS QtyUM1MR,
+                   (SELECT IFNULL(SUM(f.QtyUM1), 0) FROM MM_tblOrderF f
+                     WHERE f.MRMRowID = t.MRMRowID AND f.FItemID = t.FItemID AND f.FColorID = t.FColorID AND f.FSizeID = t.FSizeID
+                       AND f.IsScrap = 0 AND f.MRowID <> IFNULL(MRowID, '')) AS QtyUM1MO
+              FROM MM_tmpOrderF t JOIN MM_tblRequire h ON h.MRowID = t.MRMRowID
+             WHERE t.SessionID = SessionID AND t.IsScrap = 0
+             GROUP BY h.RequireID, t.MRMRowID, t.FItemID, t.FColorID, t.FSizeID) q
+      LEFT JOIN CL_tblItemList c ON c.ItemID = q.FItemID
+     WHERE q.QtyUM1 + q.QtyUM1MO > q.QtyUM1MR * (1 + vPer / 100);
 END //
 
 DELIMITER ;

@@ -83,3 +83,37 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('SO2MO', 'SizeID', 'SizeID', N'Cỡ', 60, 4, 0, '', 4, 0, 0, 0, 1), ('SO2MO', 'UMID1', 'UMID1', N'ĐVT', 50, 4, 0, '', 5, 0, 0, 0, 1),
 ('SO2MO', 'QtyUM1', 'QtyUM1', N'SL đơn hàng', 90, 2, 0, 'N2', 6, 0, 1, 0, 1), ('SO2MO', 'QtyUM1MO', 'QtyUM1MO', N'SL đã lập lệnh', 90, 2, 0, 'N2', 7, 0, 1, 0, 1),
 ('SO2MO', 'QtyUM1RM', 'QtyUM1RM', N'SL còn lại', 90, 2, 0, 'N2', 8, 0, 1, 0, 1), ('SO2MO', 'DevDate', 'DevDate', N'Ngày giao', 80, 3, 0, '', 9, 0, 0, 0, 1);
+-- The plan lines (MP2MR) and sales order lines (SO2MR) a request takes, the request lines an order takes (MR2MO), and the lines over
+-- their plan (MRoMP).
+INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly, IsCount, IsFilterRow, IsGroupPanel, IsShowFooter) VALUES ('MP2MR', N'Kế hoạch: sản phẩm còn phải yêu cầu', 1, 1, 1, 0, 1);
+INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex, ColBand, IsSum, IsAllowEdit, IsVisible) VALUES
+('MP2MR', 'MPID', 'MPID', N'Kế hoạch', 100, 4, 0, '', 0, 0, 0, 0, 1), ('MP2MR', 'FItemID', 'FItemID', N'Sản phẩm', 100, 4, 0, '', 1, 0, 0, 0, 1),
+('MP2MR', 'ItemName1', 'ItemName1', N'Tên sản phẩm', 200, 4, 0, '', 2, 0, 0, 0, 1), ('MP2MR', 'FColorID', 'FColorID', N'Màu', 60, 4, 0, '', 3, 0, 0, 0, 1),
+('MP2MR', 'FSizeID', 'FSizeID', N'Cỡ', 60, 4, 0, '', 4, 0, 0, 0, 1), ('MP2MR', 'VerID', 'VerID', N'Phiên bản', 60, 4, 0, '', 5, 0, 0, 0, 1),
+('MP2MR', 'QtyUM1MP', 'QtyUM1MP', N'SL kế hoạch', 90, 2, 0, 'N2', 6, 0, 1, 0, 1), ('MP2MR', 'QtyUM1MR', 'QtyUM1MR', N'SL đã yêu cầu', 90, 2, 0, 'N2', 7, 0, 1, 0, 1),
+('MP2MR', 'QtyUM1', 'QtyUM1', N'SL còn lại', 90, 2, 0, 'N2', 8, 0, 1, 0, 1), ('MP2MR', 'DevDate', 'DevDate', N'Ngày giao', 80, 3, 0, '', 9, 0, 0, 0, 1);
+INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly, IsCount, IsFilterRow, IsGroupPanel, IsShowFooter) VALUES ('SO2MR', N'Đơn hàng: sản phẩm còn phải yêu cầu', 1, 1, 1, 0, 1);
+INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex, ColBand, IsSum, IsAllowEdit, IsVisible) VALUES
+('SO2MR', 'SOID', 'SOID', N'Đơn hàng', 100, 4, 0, '', 0, 0, 0, 0, 1), ('SO2MR', 'ItemID', 'ItemID', N'Sản phẩm', 100, 4, 0, '', 1, 0, 0, 0, 1),
+('SO2MR', 'ItemName1', 'ItemName1', N'Tên sản phẩm', 200, 4, 0, '', 2, 0, 0, 0, 1), ('SO2MR', 'ColorID', 'ColorID', N'Màu', 60, 4, 0, '', 3, 0, 0, 0, 1),
+('SO2MR', 'SizeID', 'SizeID', N'Cỡ', 60, 4, 0, '', 4, 0, 0, 0, 1), ('SO2MR', 'QtyUM1', 'QtyUM1', N'SL đơn hàng', 90, 2, 0, 'N2', 5, 0, 1, 0, 1),
+('SO2MR', 'QtyUM1MR', 'QtyUM1MR', N'SL đã yêu cầu', 90, 2, 0, 'N2', 6, 0, 1, 0, 1), ('SO2MR', 'QtyUM1RM', 'QtyUM1RM', N'SL còn lại', 90, 2, 0, 'N2', 7, 0, 1, 0, 1),
+('SO2MR', 'DevDate', 'DevDate', N'Ngày giao', 80, 3, 0, '', 8, 0, 0, 0, 1);
+INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly, IsCount, IsFilterRow, IsGroupPanel, IsShowFooter) VALUES ('MR2MO', N'Yêu cầu: sản phẩm còn phải lập lệnh', 1, 1, 1, 0, 1);
+INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex, ColBand, IsSum, IsAllowEdit, IsVisible) VALUES
+('MR2MO', 'MRID', 'MRID', N'Yêu cầu', 100, 4, 0, '', 0, 0, 0, 0, 1), ('MR2MO', 'FItemID', 'FItemID', N'Sản phẩm', 100, 4, 0, '', 1, 0, 0, 0, 1),
+('MR2MO', 'ItemName1', 'ItemName1', N'Tên sản phẩm', 200, 4, 0, '', 2, 0, 0, 0, 1), ('MR2MO', 'FColorID', 'FColorID', N'Màu', 60, 4, 0, '', 3, 0, 0, 0, 1),
+('MR2MO', 'FSizeID', 'FSizeID', N'Cỡ', 60, 4, 0, '', 4, 0, 0, 0, 1), ('MR2MO', 'VerID', 'VerID', N'Phiên bản', 60, 4, 0, '', 5, 0, 0, 0, 1),
+('MR2MO', 'QtyUM1MR', 'QtyUM1MR', N'SL yêu cầu', 90, 2, 0, 'N2', 6, 0, 1, 0, 1), ('MR2MO', 'QtyUM1MO', 'QtyUM1MO', N'SL đã lập lệnh', 90, 2, 0, 'N2', 7, 0, 1, 0, 1),
+('MR2MO', 'QtyUM1', 'QtyUM1', N'SL còn lại', 90, 2, 0, 'N2', 8, 0, 1, 0, 1), ('MR2MO', 'DevDate', 'DevDate', N'Ngày giao', 80, 3, 0, '', 9, 0, 0, 0, 1);
+INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly, IsCount, IsFilterRow, IsGroupPanel, IsShowFooter) VALUES ('MRoMP', N'Yêu cầu quá số lượng kế hoạch', 1, 1, 1, 0, 1);
+INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex, ColBand, IsSum, IsAllowEdit, IsVisible) VALUES
+('MRoMP', 'MPID', 'MPID', N'Kế hoạch', 100, 4, 0, '', 0, 0, 0, 0, 1), ('MRoMP', 'FItemID', 'FItemID', N'Sản phẩm', 100, 4, 0, '', 1, 0, 0, 0, 1),
+('MRoMP', 'ItemName1', 'ItemName1', N'Tên sản phẩm', 200, 4, 0, '', 2, 0, 0, 0, 1), ('MRoMP', 'FColorID', 'FColorID', N'Màu', 60, 4, 0, '', 3, 0, 0, 0, 1),
+('MRoMP', 'FSizeID', 'FSizeID', N'Cỡ', 60, 4, 0, '', 4, 0, 0, 0, 1), ('MRoMP', 'QtyUM1MP', 'QtyUM1MP', N'SL kế hoạch', 90, 2, 0, 'N2', 5, 0, 1, 0, 1),
+('MRoMP', 'QtyUM1MR', 'QtyUM1MR', N'SL đã yêu cầu', 90, 2, 0, 'N2', 6, 0, 1, 0, 1), ('MRoMP', 'QtyUM1', 'QtyUM1', N'SL yêu cầu này', 90, 2, 0, 'N2', 7, 0, 1, 0, 1);
+INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly, IsCount, IsFilterRow, IsGroupPanel, IsShowFooter) VALUES ('MOoMR', N'Lệnh quá số lượng yêu cầu', 1, 0, 0, 0, 1);
+INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex, ColBand, IsSum, IsAllowEdit, IsVisible) VALUES
+('MOoMR', 'MRID', 'MRID', N'Yêu cầu', 90, 4, 0, '', 0, 0, 0, 0, 1), ('MOoMR', 'FItemID', 'FItemID', N'Sản phẩm', 100, 4, 0, '', 1, 0, 0, 0, 1),
+('MOoMR', 'ItemName1', 'ItemName1', N'Tên sản phẩm', 200, 4, 0, '', 2, 0, 0, 0, 1), ('MOoMR', 'QtyUM1MR', 'QtyUM1MR', N'SL yêu cầu', 90, 2, 0, 'N2', 3, 0, 0, 0, 1),
+('MOoMR', 'QtyUM1MO', 'QtyUM1MO', N'SL đã lập lệnh', 90, 2, 0, 'N2', 4, 0, 0, 0, 1), ('MOoMR', 'QtyUM1', 'QtyUM1', N'SL lệnh này', 90, 2, 0, 'N2', 5, 0, 0, 0, 1);
