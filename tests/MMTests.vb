@@ -384,4 +384,31 @@ Public Class MMTests
         order.ItemMR_Get("MR")
         Assert.Equal({Product & "|T38Q10|10.0000"}, order.ItemFData.Rows.Cast(Of DataRow).Select(Function(r) r("FItemID") & "|" & r("MRMRowID") & "|" & CDec(r("QtyUM1")).ToString("0.0000")))
     End Sub
+
+    ' The order reports run as grids on an order of 30 products taking 60 of the material, 50 issued to it and a receipt of 12 products
+    ' that used 24: 18 products still to receive (MM81), 26 of the material held (MM83), and 26 used over the norm for the 12 (MM88).
+    <Theory>
+    <InlineData("MM81", "FItemID", "T38P", "QtyUM1OR", "18")>
+    <InlineData("MM83", "ItemID", "T38M", "QtyUM1D", "26")>
+    <InlineData("MM88", "ItemID", "T38M", "QtyUM1D", "26")>
+    Public Sub OrderReport_ShowsWhatTheOrderReceivedAndHolds(code As String, key As String, value As String, field As String, expected As String)
+        Items()
+        For Each t In {"IM_tblEntryItem", "MM_tblProductF", "MM_tblProductM"}
+            Exec("DELETE FROM " & t & " WHERE MRowID IN ('T38E11', 'T38E12')")
+        Next
+        Exec("REPLACE INTO MM_tblOrder (MRowID, OrderID, OrderDate, TransID) VALUES ('T38O11', 'T38O-11', CURDATE(), 'MO')")
+        Exec("REPLACE INTO MM_tblOrderF (RowID, MRowID, FItemID, QtyUM1) VALUES ('T38F11', 'T38O11', '" & Product & "', 30)")
+        Exec("REPLACE INTO MM_tblOrderM (RowID, MRowID, MItemID, QtyUM1) VALUES ('T38M11', 'T38O11', '" & Material & "', 60)")
+        Exec("REPLACE INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, TransID) VALUES ('T38E11', 'T38E-11', CURDATE(), 'ME'), ('T38E12', 'T38E-12', CURDATE(), 'MF')")
+        Exec("INSERT INTO IM_tblEntryItem (RowID, MRowID, MOMRowID, ItemID, QtyUM1, IsInput) VALUES ('T38I11', 'T38E11', 'T38O11', '" & Material & "', 50, 0)")
+        Exec("INSERT INTO MM_tblProductF (RowID, MRowID, MOMRowID, FItemID, QtyUM1) VALUES ('T38P12', 'T38E12', 'T38O11', '" & Product & "', 12)")
+        Exec("INSERT INTO MM_tblProductM (RowID, MRowID, MOMRowID, MItemID, QtyUM1) VALUES ('T38U12', 'T38E12', 'T38O11', '" & Material & "', 24)")
+        Dim screen = Session.Open(code)
+        Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date1 = Today
+        Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date2 = Today
+        Session.Press(screen, "btnGrid")
+        Dim rows = Session.Find(Of GridView)(screen, "dgbGrid")
+        Dim row = Enumerable.Range(0, rows.RowCount).Single(Function(i) CStr(rows.GetRowCellValue(i, "MOID")) = "T38O-11" AndAlso CStr(rows.GetRowCellValue(i, key)) = value)
+        Assert.Equal(expected, CDec(rows.GetRowCellValue(row, field)).ToString("0.##"))
+    End Sub
 End Class
