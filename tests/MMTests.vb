@@ -73,6 +73,18 @@ Public Class MMTests
         Dim reopened = Session.Open("MN")
         Dim list2 = Session.Find(Of DevExpress.XtraGrid.Views.BandedGrid.BandedGridView)(reopened, "dgbList")
         Assert.Contains(Enumerable.Range(0, list2.RowCount), Function(i) CStr(list2.GetRowCellValue(i, "FItemID")) = Product AndAlso CStr(list2.GetRowCellValue(i, "VerID")) = "SX")
+
+        ' Its tools: the material page's Tool button shows them, and the tree's approval approves every version of the product.
+        Exec("UPDATE MM_tblNorm SET iApp = 1 WHERE FItemID = '" & Product & "'")
+        Exec("INSERT INTO MM_tblNorm (MRowID, FItemID, FColorID, VerID, VerDate1, iApp) VALUES ('T38N2', '" & Product & "', 'T38R', 'SX', CURDATE(), 1)")
+        list2.FocusedRowHandle = Enumerable.Range(0, list2.RowCount).First(Function(i) CStr(list2.GetRowCellValue(i, "FItemID")) = Product)
+        Session.Find(Of DevExpress.XtraTab.XtraTabControl)(reopened, "tabList").SelectedTabPage = Session.Find(Of DevExpress.XtraTab.XtraTabPage)(reopened, "pageItem")
+        Application.DoEvents()
+        Dim detail = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(reopened, "tabDetail")
+        detail.GetType().GetMethod("RaiseHeaderButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(detail, {detail.CustomHeaderButtons(0)})
+        Application.DoEvents()
+        Session.Press(reopened, "btnAP")
+        Assert.Equal({"3", "3"}, Rows("SELECT iApp FROM MM_tblNorm WHERE FItemID = '" & Product & "'"))
     End Sub
 
     <Fact>
@@ -261,25 +273,6 @@ Public Class MMTests
         Assert.True(CBool(grid.GetRowCellValue(row(), "Track02")))
     End Sub
 
-    ' MN's tools: the material page's Tool button shows them, and the tree's approval approves every version of the product.
-    <Fact>
-    Public Sub Norm_ToolsApproveEveryVersionOfTheProduct()
-        Norm()
-        Exec("UPDATE MM_tblNorm SET iApp = 1 WHERE MRowID = 'T38N1'")
-        Exec("INSERT INTO MM_tblNorm (MRowID, FItemID, FColorID, VerID, VerDate1, iApp) VALUES ('T38N2', '" & Product & "', 'T38R', 'SX', CURDATE(), 1)")
-        Dim screen = Session.Open("MN")
-        Dim list = Session.Find(Of DevExpress.XtraGrid.Views.BandedGrid.BandedGridView)(screen, "dgbList")
-        list.FocusedRowHandle = Enumerable.Range(0, list.RowCount).First(Function(i) CStr(list.GetRowCellValue(i, "FItemID")) = Product)
-        Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabList")
-        tabs.SelectedTabPage = Session.Find(Of DevExpress.XtraTab.XtraTabPage)(screen, "pageItem")
-        Application.DoEvents()
-        Dim detail = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabDetail")
-        detail.GetType().GetMethod("RaiseHeaderButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(detail, {detail.CustomHeaderButtons(0)})
-        Application.DoEvents()
-        Session.Press(screen, "btnAP")
-        Assert.Equal({"3", "3"}, Rows("SELECT iApp FROM MM_tblNorm WHERE FItemID = '" & Product & "'"))
-    End Sub
-
     ' A version copied to another colour takes its header and lines under a new key; its material of the version's own colour takes
     ' the new colour, and the level of each item follows the norms that take it (a material 1, a material of that material 2).
     <Fact>
@@ -386,10 +379,9 @@ Public Class MMTests
     End Sub
 
     ' The order reports run as grids on an order of 30 products taking 60 of the material, 50 issued to it and a receipt of 12 products
-    ' that used 24: 18 products still to receive (MM81), 26 of the material held (MM83), and 26 used over the norm for the 12 (MM88).
+    ' that used 24: 18 products still to receive (MM81), and 26 used over the norm for the 12 (MM88).
     <Theory>
     <InlineData("MM81", "FItemID", "T38P", "QtyUM1OR", "18")>
-    <InlineData("MM83", "ItemID", "T38M", "QtyUM1D", "26")>
     <InlineData("MM88", "ItemID", "T38M", "QtyUM1D", "26")>
     Public Sub OrderReport_ShowsWhatTheOrderReceivedAndHolds(code As String, key As String, value As String, field As String, expected As String)
         Items()

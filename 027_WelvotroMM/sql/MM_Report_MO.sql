@@ -3,7 +3,7 @@
 -- (MM_tblMoveM) and received from them with the materials used (MM_tblProductF, MM_tblProductM), dated up to Date2 (lists: Date1..Date2).
 -- The orders: iTrans 2 production (MO), 3 outsourcing (OO), else both; iMO 1 not closed by Date2, 2 made Date1..Date2, 3 not closed,
 -- else made by Date2; SOID, MPID, MOID, ObjectID, StageID, RItemID, FItemID, MItemID: '' or '%' all, '<Listed>' the codes picked under
--- SessionID (SO, MP, MO, CLO, CLXMS, CLI), else that code; the branches picked (ADB) when IsBranch. Each fills z<OutputName>_MM_tmp…
+-- SessionID (SO, MP, MO, CLO, CLXMS, CLIR, CLIF, CLI), else that code; the branches picked (ADB) when IsBranch. Each fills z<OutputName>_MM_tmp…
 -- for its pivot and returns its rows when IsReturn.
 
 DELIMITER //
@@ -44,7 +44,7 @@ BEGIN
             OR o.BranchID IN (SELECT k.PrintID FROM MM_tmpRptPick k WHERE k.ListID = 'ADB'))
        AND (MM_fnRptIn(o.OrderID, MOID, 'MO') OR MM_fnRptIn(o.MRowID, MOID, 'MO')) AND MM_fnRptIn(o.ObjectID, ObjectID, 'CLO')
        AND MM_fnRptIn(o.StageID, StageID, 'CLXMS') AND MM_fnRptIn(IFNULL(s.OrderID, ''), SOID, 'SO') AND MM_fnRptIn(IFNULL(p.MasterID, ''), MPID, 'MP')
-       AND MM_fnRptIn(IFNULL(d.ItemID, f.FItemID), RItemID, 'CLI') AND MM_fnRptIn(f.FItemID, FItemID, 'CLI');
+       AND MM_fnRptIn(IFNULL(d.ItemID, f.FItemID), RItemID, 'CLIR') AND MM_fnRptIn(f.FItemID, FItemID, 'CLIF');
 END //
 
 -- Writes MM_tmpRptOut to z<OutputName>_<Name> and returns it when IsReturn.
@@ -99,7 +99,7 @@ BEGIN
       JOIN (SELECT x.MOMRowID, x.ItemID, x.ColorID, x.SizeID, SUM(x.QtyMO) AS QtyMO, SUM(x.QtyLoss) AS QtyLoss, SUM(x.QtyME) AS QtyME,
                    SUM(x.QtyMI) AS QtyMI, SUM(x.QtyMM) AS QtyMM, SUM(x.QtyMF) AS QtyMF, SUM(x.AmtME) AS AmtME
               FROM (SELECT m.MRowID AS MOMRowID, m.MItemID AS ItemID, m.MColorID AS ColorID, m.MSizeID AS SizeID, m.QtyUM1 AS QtyMO,
-                           m.QtyUM1 * m.LossPer / (100 + m.LossPer) AS QtyLoss, 0 AS QtyME, 0 AS QtyMI, 0 AS QtyMM, 0 AS QtyMF, 0 AS AmtME
+                           CAST(m.QtyUM1 * m.LossPer / (100 + m.LossPer) AS DECIMAL(18,4)) AS QtyLoss, 0 AS QtyME, 0 AS QtyMI, 0 AS QtyMM, 0 AS QtyMF, 0 AS AmtME
                       FROM MM_tblOrderM m WHERE m.MRowID IN (SELECT f.MOMRowID FROM MM_tmpRptF f)
                     UNION ALL
                     SELECT i.MOMRowID, i.ItemID, i.ColorID, i.SizeID, 0, 0, IF(i.IsInput, 0, i.QtyUM1), IF(i.IsInput, i.QtyUM1, 0), 0, 0,
@@ -261,7 +261,7 @@ BEGIN
     CREATE TEMPORARY TABLE MM_tmpRptOut AS
     SELECT q.*, q.QtyUM1R - q.QtyUM1N AS QtyUM1D, q.QtyUM2R - q.QtyUM2N AS QtyUM2D, q.QtyUM3R - q.QtyUM3N AS QtyUM3D
       FROM (SELECT m.TransID, m.MOID, m.OrderDate, m.Memo1, m.ObjectID, m.ObjectName1, m.StageID, m.SOID, m.MPID, '' AS RItemID, '' AS RColorID,
-                   '' AS RSizeID, m.ItemID, m.ItemName1, m.ColorID, m.SizeID, m.UM1Name, m.QtyMO * r.Share AS QtyUM1N,
+                   '' AS RSizeID, m.ItemID, m.ItemName1, m.ColorID, m.SizeID, m.UM1Name, CAST(m.QtyMO * r.Share AS DECIMAL(18,4)) AS QtyUM1N,
                    m.QtyME - m.QtyMI + m.QtyMM AS QtyUM1R, m.UM2Name, m.QtyMO * r.Share * m.Factor1 AS QtyUM2N,
                    (m.QtyME - m.QtyMI + m.QtyMM) * m.Factor1 AS QtyUM2R, m.UM3Name, m.QtyMO * r.Share * m.Factor3 AS QtyUM3N,
                    (m.QtyME - m.QtyMI + m.QtyMM) * m.Factor3 AS QtyUM3R
@@ -283,11 +283,12 @@ BEGIN
     CALL MM_spRpt_Orders(SessionID, Date1, Date2, SOID, MPID, MOID, ObjectID, StageID, RItemID, FItemID, iMO, iTrans, IsBranch);
     DROP TEMPORARY TABLE IF EXISTS MM_tmpRptOut;
     CREATE TEMPORARY TABLE MM_tmpRptOut AS
-    SELECT q.*, q.QtyMFM - q.QtyMOM * IF(q.QtyMOF = 0, 0, LEAST(1, q.QtyMFF / q.QtyMOF)) AS QtyMFL
+    SELECT q.*, CAST(q.QtyMFM - q.QtyMOM * IF(q.QtyMOF = 0, 0, LEAST(1, q.QtyMFF / q.QtyMOF)) AS DECIMAL(18,4)) AS QtyMFL
       FROM (SELECT f.TransID, f.MOID, f.OrderDate, f.ObjectID, f.ObjectName1, f.SOID, f.MPID, MAX(f.RItemID) AS RItemID, MAX(f.RColorID) AS RColorID,
                    MAX(f.RSizeID) AS RSizeID, SUM(IF(f.IsScrap, 0, f.QtyUM1)) AS QtyMOF, SUM(IF(f.IsScrap, f.QtyUM1, 0)) AS QtyMOS,
                    (SELECT IFNULL(SUM(m.QtyUM1), 0) FROM MM_tblOrderM m WHERE m.MRowID = f.MOMRowID) AS QtyMOM,
-                   (SELECT IFNULL(SUM(m.QtyUM1 * m.LossPer / (100 + m.LossPer)), 0) FROM MM_tblOrderM m WHERE m.MRowID = f.MOMRowID) AS QtyMOL,
+                   (SELECT CAST(IFNULL(SUM(m.QtyUM1 * m.LossPer / (100 + m.LossPer)), 0) AS DECIMAL(18,4)) FROM MM_tblOrderM m
+                     WHERE m.MRowID = f.MOMRowID) AS QtyMOL,
                    (SELECT IFNULL(SUM(u.QtyUM1), 0) FROM MM_tblProductM u JOIN GA_tblEntry e ON e.MRowID = u.MRowID
                      WHERE u.MOMRowID = f.MOMRowID AND e.DocumentDate <= Date2) AS QtyMFM,
                    (SELECT IFNULL(SUM(p.QtyUM1), 0) FROM MM_tblProductF p JOIN GA_tblEntry e ON e.MRowID = p.MRowID
