@@ -117,3 +117,17 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('MOoMR', 'MRID', 'MRID', N'Yêu cầu', 90, 4, 0, '', 0, 0, 0, 0, 1), ('MOoMR', 'FItemID', 'FItemID', N'Sản phẩm', 100, 4, 0, '', 1, 0, 0, 0, 1),
 ('MOoMR', 'ItemName1', 'ItemName1', N'Tên sản phẩm', 200, 4, 0, '', 2, 0, 0, 0, 1), ('MOoMR', 'QtyUM1MR', 'QtyUM1MR', N'SL yêu cầu', 90, 2, 0, 'N2', 3, 0, 0, 0, 1),
 ('MOoMR', 'QtyUM1MO', 'QtyUM1MO', N'SL đã lập lệnh', 90, 2, 0, 'N2', 4, 0, 0, 0, 1), ('MOoMR', 'QtyUM1', 'QtyUM1', N'SL lệnh này', 90, 2, 0, 'N2', 5, 0, 0, 0, 1);
+-- An issue by products (MM_frmMaterialCMO): the orders' products (MO4ME1) and their materials (MO4ME2).
+INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly, IsCount, IsFilterRow, IsGroupPanel, IsShowFooter) VALUES ('MO4ME1', N'Lệnh SX/GC: sản phẩm', 0, 1, 1, 0, 1);
+INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex, ColBand, IsSum, IsAllowEdit, IsVisible) VALUES
+('MO4ME1', 'MOID', 'MOID', N'Lệnh SX/GC', 100, 4, 0, '', 0, 0, 0, 0, 1), ('MO4ME1', 'FItemID', 'FItemID', N'Sản phẩm', 100, 4, 0, '', 1, 0, 0, 0, 1),
+('MO4ME1', 'ItemName1', 'ItemName1', N'Tên sản phẩm', 200, 4, 0, '', 2, 0, 0, 0, 1), ('MO4ME1', 'FColorID', 'FColorID', N'Màu', 60, 4, 0, '', 3, 0, 0, 0, 1),
+('MO4ME1', 'FSizeID', 'FSizeID', N'Cỡ', 60, 4, 0, '', 4, 0, 0, 0, 1), ('MO4ME1', 'UMID1', 'UMID1', N'ĐVT', 50, 4, 0, '', 5, 0, 0, 0, 1),
+('MO4ME1', 'QtyUM1MO', 'QtyUM1MO', N'SL lệnh', 90, 2, 0, 'N2', 6, 0, 1, 0, 1), ('MO4ME1', 'QtyUM1MF', 'QtyUM1MF', N'SL đã nhập', 90, 2, 0, 'N2', 7, 0, 1, 0, 1),
+('MO4ME1', 'QtyUM1RM', 'QtyUM1RM', N'SL còn lại', 90, 2, 0, 'N2', 8, 0, 1, 0, 1), ('MO4ME1', 'QtyUM1', 'QtyUM1', N'SL làm lần này', 90, 2, 2, 'N2', 9, 0, 1, 1, 1);
+INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly, IsCount, IsFilterRow, IsGroupPanel, IsShowFooter) VALUES ('MO4ME2', N'Lệnh SX/GC: nguyên liệu theo sản phẩm', 0, 1, 1, 0, 1);
+INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex, ColBand, IsSum, IsAllowEdit, IsVisible) VALUES
+('MO4ME2', 'MOID', 'MOID', N'Lệnh SX/GC', 100, 4, 0, '', 0, 0, 0, 0, 1), ('MO4ME2', 'ItemID', 'ItemID', N'Nguyên liệu', 100, 4, 0, '', 1, 0, 0, 0, 1),
+('MO4ME2', 'ItemName1', 'ItemName1', N'Tên nguyên liệu', 200, 4, 0, '', 2, 0, 0, 0, 1), ('MO4ME2', 'ColorID', 'ColorID', N'Màu', 60, 4, 0, '', 3, 0, 0, 0, 1),
+('MO4ME2', 'SizeID', 'SizeID', N'Cỡ', 60, 4, 0, '', 4, 0, 0, 0, 1), ('MO4ME2', 'UMID1', 'UMID1', N'ĐVT', 50, 4, 0, '', 5, 0, 0, 0, 1),
+('MO4ME2', 'QtyUM1MO', 'QtyUM1MO', N'SL lệnh', 90, 2, 0, 'N2', 6, 0, 1, 0, 1), ('MO4ME2', 'QtyUM1', 'QtyUM1', N'SL xuất', 90, 2, 2, 'N2', 7, 0, 1, 1, 1);
