@@ -73,18 +73,6 @@ Public Class MMTests
         Dim reopened = Session.Open("MN")
         Dim list2 = Session.Find(Of DevExpress.XtraGrid.Views.BandedGrid.BandedGridView)(reopened, "dgbList")
         Assert.Contains(Enumerable.Range(0, list2.RowCount), Function(i) CStr(list2.GetRowCellValue(i, "FItemID")) = Product AndAlso CStr(list2.GetRowCellValue(i, "VerID")) = "SX")
-
-        ' Its tools: the material page's Tool button shows them, and the tree's approval approves every version of the product.
-        Exec("UPDATE MM_tblNorm SET iApp = 1 WHERE FItemID = '" & Product & "'")
-        Exec("INSERT INTO MM_tblNorm (MRowID, FItemID, FColorID, VerID, VerDate1, iApp) VALUES ('T38N2', '" & Product & "', 'T38R', 'SX', CURDATE(), 1)")
-        list2.FocusedRowHandle = Enumerable.Range(0, list2.RowCount).First(Function(i) CStr(list2.GetRowCellValue(i, "FItemID")) = Product)
-        Session.Find(Of DevExpress.XtraTab.XtraTabControl)(reopened, "tabList").SelectedTabPage = Session.Find(Of DevExpress.XtraTab.XtraTabPage)(reopened, "pageItem")
-        Application.DoEvents()
-        Dim detail = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(reopened, "tabDetail")
-        detail.GetType().GetMethod("RaiseHeaderButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(detail, {detail.CustomHeaderButtons(0)})
-        Application.DoEvents()
-        Session.Press(reopened, "btnAP")
-        Assert.Equal({"3", "3"}, Rows("SELECT iApp FROM MM_tblNorm WHERE FItemID = '" & Product & "'"))
     End Sub
 
     <Fact>
@@ -402,5 +390,25 @@ Public Class MMTests
         Dim rows = Session.Find(Of GridView)(screen, "dgbGrid")
         Dim row = Enumerable.Range(0, rows.RowCount).Single(Function(i) CStr(rows.GetRowCellValue(i, "MOID")) = "T38O-11" AndAlso CStr(rows.GetRowCellValue(i, key)) = value)
         Assert.Equal(expected, CDec(rows.GetRowCellValue(row, field)).ToString("0.##"))
+    End Sub
+
+    ' MN's tools: the material page's Tool button shows them, and the tree's approval approves every version of the product.
+    <Fact>
+    Public Sub Norm_ToolsApproveEveryVersionOfTheProduct()
+        Norm()
+        Exec("UPDATE MM_tblNorm SET iApp = 1 WHERE MRowID = 'T38N1'")
+        Exec("INSERT INTO MM_tblNorm (MRowID, FItemID, FColorID, VerID, VerDate1, iApp) VALUES ('T38N2', '" & Product & "', 'T38R', 'SX', CURDATE(), 1)")
+        Dim screen = Session.Open("MN")
+        Dim list = Session.Find(Of DevExpress.XtraGrid.Views.BandedGrid.BandedGridView)(screen, "dgbList")
+        list.FocusedRowHandle = Enumerable.Range(0, list.RowCount).First(Function(i) CStr(list.GetRowCellValue(i, "FItemID")) = Product)
+        Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabList").SelectedTabPage = Session.Find(Of DevExpress.XtraTab.XtraTabPage)(screen, "pageItem")
+        Application.DoEvents()
+        Dim detail = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabDetail")
+        detail.GetType().GetMethod("RaiseHeaderButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(detail, {detail.CustomHeaderButtons(0)})
+        Application.DoEvents()
+        Using Session.Answer(DialogResult.OK)
+            Session.Press(screen, "btnAP")
+        End Using
+        Assert.Equal({"3", "3"}, Rows("SELECT iApp FROM MM_tblNorm WHERE FItemID = '" & Product & "'"))
     End Sub
 End Class
