@@ -1,7 +1,8 @@
 Imports DevExpress.XtraGrid.Views.Grid
 
-' MM's production screens as the user drives them: the norm MN (a product's materials), the norm margins MNR, the machine
-' capacity MMC.
+' MM's production screens as the user drives them: the norm MN (a product's materials), the norm margins MNR, the stock check
+' MEQ, the clearing of an order's materials MOC, the data check MM91, the wage prices in the norms MNJ, the production follow-up
+' MM80; a move's and a receipt's rules, the norm's copies and levels.
 <Collection("Program")>
 Public Class MMTests
     Private Const Product = "T38P", Material = "T38M"
@@ -30,15 +31,23 @@ Public Class MMTests
         Return target.GetType().GetField(name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic).GetValue(target)
     End Function
 
-    ' A product made here (iItem 7) and its material, in unit CAI; the product's norms cleared.
+    ' A product made here (iItem 7) and its material, in unit CAI; their norms cleared.
     Private Shared Sub Items()
         Exec("INSERT IGNORE INTO CL_tblItemUM (UMID, UMName1) VALUES ('CAI', 'Cái')")
         Exec("REPLACE INTO CL_tblItemList (ItemID, ItemName1, UMID, UMID1, Factor, Factor1, iItem) VALUES ('" & Product & "', 'Áo thử', 'CAI', 'CAI', 1, 1, 7), ('" & Material & "', 'Vải thử', 'CAI', 'CAI', 1, 1, 2)")
         For Each t In {"MM_tblNormM", "MM_tblNormS", "MM_tblNormJ"}
-            Exec("DELETE FROM " & t & " WHERE MRowID IN (SELECT n.MRowID FROM MM_tblNorm n WHERE n.FItemID = '" & Product & "')")
+            Exec("DELETE FROM " & t & " WHERE MRowID IN (SELECT n.MRowID FROM MM_tblNorm n WHERE n.FItemID IN ('" & Product & "', '" & Material & "'))")
         Next
-        Exec("DELETE FROM MM_tblNorm WHERE FItemID = '" & Product & "'")
+        Exec("DELETE FROM MM_tblNorm WHERE FItemID IN ('" & Product & "', '" & Material & "')")
         JS_dtItem = Nothing : JS_dtUnit = Nothing
+    End Sub
+
+    ' The product's norm: 2.5 of the material a unit with 10 % loss, and 5 % of the product back as scrap of the material.
+    Private Shared Sub Norm()
+        Items()
+        Exec("INSERT INTO MM_tblNorm (MRowID, FItemID, VerID, VerDate1, iApp) VALUES ('T38N1', '" & Product & "', 'SX', CURDATE(), 3)")
+        Exec("INSERT INTO MM_tblNormM (RowID, MRowID, MItemID, QtyUM1, LossPer) VALUES ('T38N1M', 'T38N1', '" & Material & "', 2.5, 10)")
+        Exec("INSERT INTO MM_tblNormS (RowID, MRowID, SItemID, ScrapPer) VALUES ('T38N1S', 'T38N1', '" & Material & "', 5)")
     End Sub
 
     <Fact>
@@ -101,5 +110,305 @@ Public Class MMTests
                 Assert.Equal(c.Over, move.IsOver1())
             End Using
         Next
+    End Sub
+
+    ' MEQ: what 5 units take by the norm (2.75 each with the loss) against the material's stock of 10: 3.75 short, 3 units made whole.
+    <Fact>
+    Public Sub Equation_ShowsWhatTheNormTakesAgainstTheStock()
+        Norm()
+        Exec("DELETE FROM IM_tblEntryItem WHERE ItemID = '" & Material & "'")
+        Exec("INSERT INTO IM_tblEntryItem (RowID, MRowID, ItemID, QtyUM1, IsInput) VALUES ('T38I2', 'T38E2', '" & Material & "', 10, 1)")
+        Dim screen = Session.Open("MEQ")
+        Session.Enter(screen, "txtItemID", Product)
+        Session.Enter(screen, "cmbVerID", "SX")
+        Session.Enter(screen, "nudQtyUM1", 5D)
+        Session.Press(screen, "btnPrint")
+        Dim grid = Session.Find(Of GridView)(screen, "dgvDetail")
+        Assert.Equal(1, grid.RowCount)
+        Assert.Equal({13.75D, 10D, 3.75D, 3D}, {"QtyUM1RQ", "QtyUM1ST", "QtyUM1LK", "QtyFItem"}.Select(Function(c) CDec(grid.GetRowCellValue(0, c))))
+    End Sub
+
+    ' MOC: an order holds what was issued to it less what its receipts used (10 - 4); the clearing saves that as an IE voucher on the
+    ' order, and the order holds nothing after it.
+    <Fact>
+    Public Sub MaterialClear_SavesAnOrdersLeftoverAsAVoucherAndTheOrderHoldsNoMore()
+        Items()
+        Exec("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1) VALUES ('T38V', 'Xưởng thử')")
+        Exec("INSERT IGNORE INTO CL_tblItemIEMode (IEModeID, IEModeName1, iIEMode, TransID) VALUES ('T38X', 'Vét thử', 2, 'IE')")
+        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1) VALUES ('621T38', 'Chi phí nguyên liệu thử')")
+        Exec("DELETE FROM IM_tblEntryItem WHERE MOMRowID = 'T38O3'")
+        Exec("DELETE FROM MM_tblProductM WHERE MOMRowID = 'T38O3'")
+        Exec("DELETE FROM GA_tblEntry WHERE MRowID IN ('T38E3', 'T38E4')")
+        Exec("REPLACE INTO MM_tblOrder (MRowID, OrderID, OrderDate, ObjectID, BranchID, TransID) VALUES ('T38O3', 'T38O-3', CURDATE(), 'T38V', '" & JS_BranchID & "', 'MO')")
+        Exec("INSERT INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, TransID) VALUES ('T38E3', 'T38E-3', CURDATE(), 'ME'), ('T38E4', 'T38E-4', CURDATE(), 'MF')")
+        Exec("INSERT INTO IM_tblEntryItem (RowID, MRowID, MOMRowID, ItemID, StoreID, QtyUM1, IsInput) VALUES ('T38I3', 'T38E3', 'T38O3', '" & Material & "', 'K1', 10, 0)")
+        Exec("INSERT INTO MM_tblProductM (RowID, MRowID, MOMRowID, MItemID, StoreID, QtyUM1) VALUES ('T38U4', 'T38E4', 'T38O3', '" & Material & "', 'K1', 4)")
+        Dim screen = Session.Open("MOC")
+        Session.Enter(screen, "cmbIEModeID", "T38X")
+        Session.Enter(screen, "txtMOID", "T38O-3")
+        Using Session.Answer(DialogResult.No)
+            Session.Press(screen, "btnAdd")
+        End Using
+        Dim grid = Session.Find(Of GridView)(screen, "dgvDetail")
+        Assert.Equal(6D, CDec(grid.GetRowCellValue(0, "QtyUM1")))
+        grid.SetRowCellValue(0, "OffAcctID", "621T38")
+        Using Session.Answer(DialogResult.OK)
+            Session.Press(screen, "btnSave")
+        End Using
+        Assert.Equal({"IE|MOC|6.0000"}, Rows("SELECT e.TransID, e.SysID, i.QtyUM1 FROM IM_tblEntryItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID WHERE i.MOMRowID = 'T38O3' AND e.SysID = 'MOC'"))
+        Assert.Empty(Rows("CALL MM_spMaterialClear_Get('T38O-3', CURDATE())"))
+    End Sub
+
+    ' A receipt's materials are its products' quantity times their norm's materials with the loss (4 x 2.5 x 1.1), from the store
+    ' given; its scrap is the norm's share of the products (5 % of 4).
+    <Fact>
+    Public Sub Receipt_TakesMaterialsAndScrapByTheProductsNorm()
+        Norm()
+        Dim receipt As New MM.MM_clsProduct With {.Trans = New JS_clsTrans With {.TransID = "MF"}, .SessionID = JS_NewID()}
+        receipt.ListLoad(" WHERE 1 = 0")
+        receipt.ItemFLoad(False)
+        Dim line = receipt.ItemFData.NewRow()
+        line("FItemID") = Product : line("QtyUM1") = 4D : line("IsScrap") = False : line("iItem") = 7
+        receipt.ItemFData.Rows.Add(line)
+        Assert.True(receipt.ItemFSave())
+        receipt.ItemMCalc("K1")
+        Assert.Equal({Material & "|11.0000|K1"}, receipt.ItemMData.Rows.Cast(Of DataRow).Select(Function(r) r("MItemID") & "|" & CDec(r("QtyUM1")).ToString("0.0000") & "|" & r("StoreID")))
+        receipt.ItemSCalc()
+        Assert.Equal({Product & "|False|4.0000", Material & "|True|0.2000"}, receipt.ItemFData.Rows.Cast(Of DataRow).Select(Function(r) r("FItemID") & "|" & CStr(r("IsScrap")) & "|" & CDec(r("QtyUM1")).ToString("0.0000")))
+    End Sub
+
+    ' Does work on the dialog that open shows, then closes it.
+    Private Shared Sub OnDialog(Of T As Form)(open As Action, work As Action(Of T))
+        Dim failed As Exception = Nothing
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   Dim f = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible)
+                                   If f Is Nothing Then Return
+                                   timer.Stop()
+                                   Try
+                                       work(f)
+                                   Catch ex As Exception
+                                       failed = ex
+                                   End Try
+                                   f.DialogResult = DialogResult.Cancel
+                               End Sub
+        timer.Start()
+        open()
+        timer.Dispose()
+        If failed IsNot Nothing Then Throw failed
+    End Sub
+
+    ' MM91: a voucher dated before the order it serves is listed; the repair moves the order's date back to it, and the list is empty.
+    <Fact>
+    Public Sub DataCheck_ListsAVoucherDatedBeforeItsOrderAndTheRepairMovesTheOrdersDate()
+        Dim screen = Session.Open("MM91")
+        Dim period = Session.Find(Of AP.AP_PeriodDate)(screen, "AP_PeriodDate1")
+        Dim d1 = period.Date1.ToString("yyyy-MM-dd"), d2 = period.Date2.ToString("yyyy-MM-dd")
+        Exec("DELETE FROM IM_tblEntryItem WHERE RowID = 'T38I5'")
+        Exec("DELETE FROM GA_tblEntry WHERE MRowID = 'T38E5'")
+        Exec("REPLACE INTO MM_tblOrder (MRowID, OrderID, OrderDate, TransID) VALUES ('T38O5', 'T38O-5', '" & d2 & "', 'MO')")
+        Exec("INSERT INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, TransID) VALUES ('T38E5', 'T38E-5', '" & d1 & "', 'ME')")
+        Exec("INSERT INTO IM_tblEntryItem (RowID, MRowID, MOMRowID, ItemID, QtyUM1) VALUES ('T38I5', 'T38E5', 'T38O5', '" & Material & "', 1)")
+        Session.Press(screen, "btnOK")
+        Dim grid = Session.Find(Of GridView)(screen, "dgvList")
+        Assert.Contains(Enumerable.Range(0, grid.RowCount), Function(i) CStr(grid.GetRowCellValue(i, "DocumentID")) = "T38E-5" AndAlso CStr(grid.GetRowCellValue(i, "OrderID")) = "T38O-5")
+        Session.Press(screen, "btnRepair")
+        Assert.Equal(0, grid.RowCount)
+        Assert.Equal({d1}, Rows("SELECT DATE_FORMAT(OrderDate, '%Y-%m-%d') FROM MM_tblOrder WHERE MRowID = 'T38O5'"))
+    End Sub
+
+    ' MNJ: a wage price sheet's price of a product's step becomes that step's wage line in the product's norm, in place of the old one.
+    <Fact>
+    Public Sub NormHRM_PutsTheWagePriceOfAStepIntoTheProductsNorm()
+        Norm()
+        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1) VALUES ('622T38', 'Chi phí nhân công thử')")
+        Exec("INSERT IGNORE INTO CL_tblCostList (CostID, CostName1) VALUES ('T38C', 'Khoản mục thử')")
+        Exec("DELETE FROM YP_tblWagePriceItem WHERE MRowID = 'T38W1'")
+        Exec("REPLACE INTO YP_tblWagePrice (MRowID, TransID, ApplyDate) VALUES ('T38W1', 'YPW', CURDATE())")
+        Exec("INSERT INTO YP_tblWagePriceItem (RowID, MRowID, ItemID, StepID, PriceStd) VALUES ('T38W1I', 'T38W1', '" & Product & "', 'T38ST', 1500)")
+        Exec("INSERT INTO MM_tblNormJ (RowID, MRowID, StepID, StepAmt, IsHRM) VALUES ('T38N1J', 'T38N1', 'T38ST', 1000, 1)")
+        For Each old In Application.OpenForms.OfType(Of frmMain).ToArray()
+            old.Dispose()
+        Next
+        Dim main As New frmMain
+        main.Show()
+        OnDialog(Of MM.MM_frmNormHRM)(Sub() AP.AP_Menu.MenuMdi(New JS_MenuAllow With {.MenuID = "MNJ"}), Sub(f)
+                                                 Session.Find(Of AP.AP_PeriodDate)(f, "AP_PeriodDate1").Date1 = Today.AddDays(-1)
+                                                 Session.Find(Of AP.AP_PeriodDate)(f, "AP_PeriodDate1").Date2 = Today.AddDays(1)
+                                                 Session.Enter(f, "cmbAcctID", "622T38")
+                                                 Session.Enter(f, "cmbCostID", "T38C")
+                                                 Session.Press(f, "btnPrint")
+                                             End Sub)
+        Assert.Equal({"T38ST|622T38|T38C|1500.0000|True"}, Rows("SELECT StepID, AcctID, CostID, StepAmt, IsHRM FROM MM_tblNormJ WHERE MRowID = 'T38N1'"))
+    End Sub
+
+    ' MM80: an order's product line is listed with its steps; a step ticked and saved is kept for the line and shows again.
+    <Fact>
+    Public Sub OrderTrack_KeepsALinesTickedStepAndShowsItAgain()
+        Items()
+        Exec("DELETE FROM MM_tblOrderFtrack WHERE RowID = 'T38F6'")
+        Exec("REPLACE INTO MM_tblOrder (MRowID, OrderID, OrderDate, TransID) VALUES ('T38O6', 'T38O-6', CURDATE(), 'MO')")
+        Exec("REPLACE INTO MM_tblOrderF (RowID, MRowID, FItemID, QtyUM1) VALUES ('T38F6', 'T38O6', '" & Product & "', 20)")
+        Dim screen = Session.Open("MM80")
+        Dim grid = Session.Find(Of GridView)(screen, "dgvDetail")
+        Dim row = Function() Enumerable.Range(0, grid.RowCount).Single(Function(i) CStr(grid.GetRowCellValue(i, "OrderID")) = "T38O-6")
+        Session.Press(screen, "btnGrid")
+        Session.Press(screen, "btnEdit")
+        grid.SetRowCellValue(row(), "Track02", True)
+        grid.SetRowCellValue(row(), "Remark", "Đã cắt")
+        Session.Press(screen, "btnSave")
+        Assert.Equal({"False|True|Đã cắt"}, Rows("SELECT Track01, Track02, Remark FROM MM_tblOrderFtrack WHERE RowID = 'T38F6'"))
+        Assert.True(CBool(grid.GetRowCellValue(row(), "Track02")))
+    End Sub
+
+    ' A version copied to another colour takes its header and lines under a new key; its material of the version's own colour takes
+    ' the new colour, and the level of each item follows the norms that take it (a material 1, a material of that material 2).
+    <Fact>
+    Public Sub NormCopy_GivesAVersionToAnotherColourAndLevelsFollowTheNorms()
+        Norm()
+        Exec("UPDATE MM_tblNorm SET FColorID = 'T38W' WHERE MRowID = 'T38N1'")
+        Exec("UPDATE MM_tblNormM SET MColorID = 'T38W' WHERE RowID = 'T38N1M'")
+        OnDialog(Of MM.MM_frmNormCopy2Color)(Sub()
+                                                 Dim copy As New MM.MM_frmNormCopy2Color With {.MenuAllow = New JS_MenuAllow With {.MenuID = "MN"}, .MRowID = "T38N1",
+                                                     .ItemID = Product, .ColorID = "T38W", .SizeID = ""}
+                                                 copy.ShowDialog()
+                                             End Sub, Sub(f)
+                                                          Session.Enter(f, "txtID", "T38R")
+                                                          Session.Press(f, "btnPrint")
+                                                      End Sub)
+        Assert.Equal({"T38R|T38M|T38R|2.500000|1"}, Rows("SELECT n.FColorID, m.MItemID, m.MColorID, m.QtyUM1, n.iApp FROM MM_tblNorm n JOIN MM_tblNormM m ON m.MRowID = n.MRowID WHERE n.FItemID = '" & Product & "' AND n.MRowID <> 'T38N1'"))
+
+        Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1, iItem) VALUES ('T38Y', 'Sợi thử', 2)")
+        Exec("INSERT INTO MM_tblNorm (MRowID, FItemID, VerID) VALUES ('T38N3', '" & Material & "', 'SX')")
+        Exec("INSERT INTO MM_tblNormM (RowID, MRowID, MItemID, QtyUM1) VALUES ('T38N3M', 'T38N3', 'T38Y', 1)")
+        Assert.True(New MM.MM_clsNorm().NormLevel(Product))
+        Assert.Equal({Product & "|0", Material & "|1", "T38Y|2"}, Rows("SELECT ItemID, iLevel FROM CL_tblItemList WHERE ItemID IN ('" & Product & "', '" & Material & "', 'T38Y') ORDER BY iLevel"))
+    End Sub
+
+    ' A receipt takes from its order what the order still has to receive: 20 ordered, 8 received by another receipt, 12 left.
+    <Fact>
+    Public Sub Receipt_TakesWhatItsOrderStillHasToReceive()
+        Items()
+        Exec("DELETE FROM MM_tblProductF WHERE MOMRowID = 'T38O7'")
+        Exec("REPLACE INTO MM_tblOrder (MRowID, OrderID, OrderDate, TransID) VALUES ('T38O7', 'T38O-7', CURDATE(), 'MO')")
+        Exec("REPLACE INTO MM_tblOrderF (RowID, MRowID, FItemID, QtyUM1) VALUES ('T38F7', 'T38O7', '" & Product & "', 20)")
+        Exec("INSERT INTO MM_tblProductF (RowID, MRowID, MOMRowID, FItemID, QtyUM1) VALUES ('T38P7', 'T38R7', 'T38O7', '" & Product & "', 8)")
+        Dim receipt As New MM.MM_clsProduct With {.Trans = New JS_clsTrans With {.TransID = "MF"}, .SessionID = "T38O-7"}
+        receipt.ListLoad(" WHERE 1 = 0")
+        receipt.ItemFLoad(False)
+        receipt.ItemMOF_Get()
+        Assert.Equal({Product & "|T38O-7|12.0000"}, receipt.ItemFData.Rows.Cast(Of DataRow).Select(Function(r) r("FItemID") & "|" & r("MOID") & "|" & CDec(r("QtyUM1")).ToString("0.0000")))
+    End Sub
+
+    ' An issue to an order takes what the order's material line still lacks: 10 set, 4 issued by an earlier issue (posted out of its
+    ' store), 6 left; a return takes what the order holds, the 4, and so does a move out of the order.
+    <Fact>
+    Public Sub MaterialIssue_TakesWhatTheOrderStillLacksAndAReturnOrMoveWhatItHolds()
+        Items()
+        For Each t In {"IM_tblEntryItem", "IM_tblMoveItem"}
+            Exec("DELETE FROM " & t & " WHERE MRowID = 'T38E8'")
+        Next
+        Exec("REPLACE INTO MM_tblOrder (MRowID, OrderID, OrderDate, TransID) VALUES ('T38O8', 'T38O-8', CURDATE(), 'MO')")
+        Exec("REPLACE INTO MM_tblOrderM (RowID, MRowID, MItemID, QtyUM1) VALUES ('T38M8', 'T38O8', '" & Material & "', 10)")
+        Exec("REPLACE INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, TransID) VALUES ('T38E8', 'T38E-8', CURDATE(), 'ME')")
+        Exec("INSERT INTO IM_tblMoveItem (RowID, MRowID, MOMRowID, ItemID, StoreID1, QtyUM1) VALUES ('T38V8', 'T38E8', 'T38O8', '" & Material & "', 'K1', 4)")
+        Exec("CALL IM_spMove_Post('T38E8', 'ME')")
+        For Each c In {New With {.TransID = "ME", .Qty = 6D}, New With {.TransID = "MI", .Qty = 4D}}
+            Dim issue As New MM.MM_clsMaterial With {.Trans = New JS_clsTrans With {.TransID = c.TransID}, .SessionID = "T38O-8"}
+            issue.ListLoad(" WHERE 1 = 0")
+            issue.ItemLoad(False)
+            issue.ItemMO_Get()
+            Assert.Equal({Material & "|" & c.Qty.ToString("0.0000")}, issue.ItemData.Rows.Cast(Of DataRow).Select(Function(r) r("ItemID") & "|" & CDec(r("QtyUM1")).ToString("0.0000")))
+        Next
+        Dim move As New MM.MM_clsMove With {.Trans = New JS_clsTrans With {.TransID = "MM"}, .SessionID = "T38O-8"}
+        move.ListLoad(" WHERE 1 = 0")
+        move.ItemLoad(False)
+        move.ItemMO_Get()
+        Assert.Equal({Material & "|T38O-8|4.0000"}, move.ItemData.Rows.Cast(Of DataRow).Select(Function(r) r("MItemID") & "|" & r("MOID1") & "|" & CDec(r("QtyUM1")).ToString("0.0000")))
+    End Sub
+
+    ' An order takes from a plan what the plan's line still lacks in orders: 50 planned, 20 ordered by another order, 30 left.
+    <Fact>
+    Public Sub Order_TakesWhatThePlanStillLacksInOrders()
+        Items()
+        Exec("DELETE FROM MM_tblOrderF WHERE MPMRowID = 'T38P9'")
+        Exec("REPLACE INTO MM_tblMaster (MRowID, MasterID, MasterDate) VALUES ('T38P9', 'T38P-9', CURDATE())")
+        Exec("REPLACE INTO MM_tblMasterR (RowID, MRowID, ItemID, QtyUM1) VALUES ('T38R9', 'T38P9', '" & Product & "', 50)")
+        Exec("INSERT INTO MM_tblOrderF (RowID, MRowID, MPMRowID, FItemID, QtyUM1) VALUES ('T38F9', 'T38O9', 'T38P9', '" & Product & "', 20)")
+        Dim order As New MM.MM_clsOrder With {.Trans = New JS_clsTrans With {.TransID = "MO"}, .SessionID = "T38P-9"}
+        order.ListLoad(" WHERE 1 = 0")
+        order.ItemFLoad(False)
+        order.ItemMP_Get()
+        Assert.Equal({Product & "|T38P9|30.0000"}, order.ItemFData.Rows.Cast(Of DataRow).Select(Function(r) r("FItemID") & "|" & r("MPMRowID") & "|" & CDec(r("QtyUM1")).ToString("0.0000")))
+    End Sub
+
+    ' A request takes from a plan what the plan's line still lacks in requests (50 planned, 15 requested: 35), and an order takes from a
+    ' request what it still lacks in orders (15 requested, 5 ordered: 10).
+    <Fact>
+    Public Sub Request_TakesWhatThePlanStillLacksAndAnOrderWhatTheRequestLacks()
+        Items()
+        Exec("DELETE FROM MM_tblRequireItem WHERE MPMRowID = 'T38P10'")
+        Exec("DELETE FROM MM_tblOrderF WHERE MRMRowID = 'T38Q10'")
+        Exec("REPLACE INTO MM_tblMaster (MRowID, MasterID, MasterDate) VALUES ('T38P10', 'T38P-10', CURDATE())")
+        Exec("REPLACE INTO MM_tblMasterR (RowID, MRowID, ItemID, QtyUM1) VALUES ('T38R10', 'T38P10', '" & Product & "', 50)")
+        Exec("REPLACE INTO MM_tblRequire (MRowID, RequireID, RequireDate, TransID) VALUES ('T38Q10', 'T38Q-10', CURDATE(), 'MR')")
+        Exec("INSERT INTO MM_tblRequireItem (RowID, MRowID, MPMRowID, FItemID, QtyUM1) VALUES ('T38I10', 'T38Q10', 'T38P10', '" & Product & "', 15)")
+        Exec("INSERT INTO MM_tblOrderF (RowID, MRowID, MRMRowID, FItemID, QtyUM1) VALUES ('T38F10', 'T38O10', 'T38Q10', '" & Product & "', 5)")
+        Dim request As New MM.MM_clsRequire With {.Trans = New JS_clsTrans With {.TransID = "MR"}, .SessionID = "T38P-10"}
+        request.ListLoad(" WHERE 1 = 0")
+        request.ItemLoad(False)
+        request.ItemMP_Get()
+        Assert.Equal({Product & "|35.0000"}, request.ItemData.Rows.Cast(Of DataRow).Select(Function(r) r("FItemID") & "|" & CDec(r("QtyUM1")).ToString("0.0000")))
+        Dim order As New MM.MM_clsOrder With {.Trans = New JS_clsTrans With {.TransID = "MO"}, .SessionID = "T38Q-10"}
+        order.ListLoad(" WHERE 1 = 0")
+        order.ItemFLoad(False)
+        order.ItemMR_Get("MR")
+        Assert.Equal({Product & "|T38Q10|10.0000"}, order.ItemFData.Rows.Cast(Of DataRow).Select(Function(r) r("FItemID") & "|" & r("MRMRowID") & "|" & CDec(r("QtyUM1")).ToString("0.0000")))
+    End Sub
+
+    ' The order reports run as grids on an order of 30 products taking 60 of the material, 50 issued to it and a receipt of 12 products
+    ' that used 24: 18 products still to receive (MM81), and 26 used over the norm for the 12 (MM88).
+    <Theory>
+    <InlineData("MM81", "FItemID", "T38P", "QtyUM1OR", "18")>
+    <InlineData("MM88", "ItemID", "T38M", "QtyUM1D", "26")>
+    Public Sub OrderReport_ShowsWhatTheOrderReceivedAndHolds(code As String, key As String, value As String, field As String, expected As String)
+        Items()
+        For Each t In {"IM_tblEntryItem", "MM_tblProductF", "MM_tblProductM"}
+            Exec("DELETE FROM " & t & " WHERE MRowID IN ('T38E11', 'T38E12')")
+        Next
+        Exec("REPLACE INTO MM_tblOrder (MRowID, OrderID, OrderDate, TransID) VALUES ('T38O11', 'T38O-11', CURDATE(), 'MO')")
+        Exec("REPLACE INTO MM_tblOrderF (RowID, MRowID, FItemID, QtyUM1) VALUES ('T38F11', 'T38O11', '" & Product & "', 30)")
+        Exec("REPLACE INTO MM_tblOrderM (RowID, MRowID, MItemID, QtyUM1) VALUES ('T38M11', 'T38O11', '" & Material & "', 60)")
+        Exec("REPLACE INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, TransID) VALUES ('T38E11', 'T38E-11', CURDATE(), 'ME'), ('T38E12', 'T38E-12', CURDATE(), 'MF')")
+        Exec("INSERT INTO IM_tblEntryItem (RowID, MRowID, MOMRowID, ItemID, QtyUM1, IsInput) VALUES ('T38I11', 'T38E11', 'T38O11', '" & Material & "', 50, 0)")
+        Exec("INSERT INTO MM_tblProductF (RowID, MRowID, MOMRowID, FItemID, QtyUM1) VALUES ('T38P12', 'T38E12', 'T38O11', '" & Product & "', 12)")
+        Exec("INSERT INTO MM_tblProductM (RowID, MRowID, MOMRowID, MItemID, QtyUM1) VALUES ('T38U12', 'T38E12', 'T38O11', '" & Material & "', 24)")
+        Dim screen = Session.Open(code)
+        Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date1 = Today
+        Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date2 = Today
+        Session.Press(screen, "btnGrid")
+        Dim rows = Session.Find(Of GridView)(screen, "dgbGrid")
+        Dim row = Enumerable.Range(0, rows.RowCount).Single(Function(i) CStr(rows.GetRowCellValue(i, "MOID")) = "T38O-11" AndAlso CStr(rows.GetRowCellValue(i, key)) = value)
+        Assert.Equal(expected, CDec(rows.GetRowCellValue(row, field)).ToString("0.##"))
+    End Sub
+
+    ' MN's tools: the material page's Tool button shows them, and the tree's approval approves every version of the product.
+    <Fact>
+    Public Sub Norm_ToolsApproveEveryVersionOfTheProduct()
+        Norm()
+        Exec("UPDATE MM_tblNorm SET iApp = 1 WHERE MRowID = 'T38N1'")
+        Exec("INSERT INTO MM_tblNorm (MRowID, FItemID, FColorID, VerID, VerDate1, iApp) VALUES ('T38N2', '" & Product & "', 'T38R', 'SX', CURDATE(), 1)")
+        Dim screen = Session.Open("MN")
+        Dim list = Session.Find(Of DevExpress.XtraGrid.Views.BandedGrid.BandedGridView)(screen, "dgbList")
+        list.FocusedRowHandle = Enumerable.Range(0, list.RowCount).First(Function(i) CStr(list.GetRowCellValue(i, "FItemID")) = Product)
+        Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabList").SelectedTabPage = Session.Find(Of DevExpress.XtraTab.XtraTabPage)(screen, "pageItem")
+        Application.DoEvents()
+        Dim detail = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabDetail")
+        detail.GetType().GetMethod("RaiseHeaderButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(detail, {detail.CustomHeaderButtons(0)})
+        Application.DoEvents()
+        Using Session.Answer(DialogResult.OK)
+            Session.Press(screen, "btnAP")
+        End Using
+        Assert.Equal({"3", "3"}, Rows("SELECT iApp FROM MM_tblNorm WHERE FItemID = '" & Product & "'"))
     End Sub
 End Class
