@@ -36,7 +36,8 @@ Public Class IMTests
             Exec("DELETE FROM " & t & " WHERE MRowID IN (SELECT MRowID FROM IM_tblEntryItem WHERE ItemID = '" & Item & "' UNION " &
                  "SELECT MRowID FROM IM_tblRequireItem WHERE ItemID = '" & Item & "' UNION SELECT MRowID FROM IM_tblRecordItem WHERE ItemID = '" & Item & "')")
         Next
-        For Each t In {"IM_tblEntryItem", "IM_tblMoveItem", "IM_tblRequireItem", "IM_tblRecordItem"}
+        Exec("DELETE FROM SM_tblOrder WHERE MRowID = 'T9MSO'")
+        For Each t In {"IM_tblEntryItem", "IM_tblMoveItem", "IM_tblRequireItem", "IM_tblRecordItem", "SM_tblOrderItem", "IM_tblSafetyStockItem"}
             Exec("DELETE FROM " & t & " WHERE ItemID = '" & Item & "'")
         Next
         JS_dtAcct = Nothing : JS_dtStore = Nothing : JS_dtObject = Nothing : JS_dtItem = Nothing
@@ -68,6 +69,19 @@ Public Class IMTests
         End If
         Assert.True(doc.ItemSave() AndAlso doc.ListSave())
         Return doc
+    End Function
+
+    ' The rows that report procedure name gives for the values (in the order of its parameters), as "column column ..." of cols.
+    Private Shared Function Report(name As String, cols As String(), ParamArray values As Object()) As String()
+        With JS_SVR
+            .SqlCmdType = CommandType.Text
+            .SqlText = "CALL " & name & "(" & String.Join(", ", values.Select(Function(v, i) "@p" & i)) & ")"
+            .SqlParaClear()
+            For i = 0 To values.Length - 1
+                .SqlParaAdd("@p" & i, values(i))
+            Next
+            Return .ReturnDataTable().Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", cols.Select(Function(c) If(TypeOf r(c) Is Decimal, CDec(r(c)).ToString("0.##", Globalization.CultureInfo.InvariantCulture), CStr(r(c)))))).ToArray()
+        End With
     End Function
 
     Private Shared Function Bal(store As String) As Decimal
@@ -205,5 +219,77 @@ Public Class IMTests
             Assert.True(.RunAVG())
         End With
         Assert.Equal({"-1000", "-400", "400"}, Rows("SELECT CAST(IF(IsInput, 1, -1) * CostAmt AS SIGNED) FROM IM_tblEntryItem WHERE ItemID = '" & Item & "' AND (NOT IsInput OR StoreID = '" & S2 & "') ORDER BY 1"))
+    End Sub
+
+    <Fact>
+    Public Sub ProvisionalStock_TakesOffWhatOpenSalesOrdersStillWant()
+        Clear()
+        Stock("II", S1, 10D, 1000D, Today)
+        Exec("INSERT INTO SM_tblOrder (MRowID, OrderID, OrderDate) VALUES ('T9MSO', 'T9MSO', CURDATE())")
+        Exec("INSERT INTO SM_tblOrderItem (RowID, MRowID, ItemID, QtyUM1, IsReserve) VALUES ('T9MSO1', 'T9MSO', '" & Item & "', 3, 1)")
+        Dim issue = Stock("IE", S1, 1D, 100D, Today)
+        Exec("UPDATE IM_tblEntryItem SET SOMRowID = 'T9MSO' WHERE MRowID = '" & CStr(issue.ListPosition()("MRowID")) & "'")
+        Dim screen = Session.Open("IM19")
+        Session.Find(Of AP.AP_ucPrintListed)(screen, "AP_ItemListed1").Text = Item
+        Session.Press(screen, "btnGrid")
+        Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
+        Assert.Equal(1, grid.RowCount)
+        Assert.Equal({9D, 2D, 7D}, {"DQtyUM1", "SOQtyUM1", "VQtyUM1"}.Select(Function(c) CDec(grid.GetRowCellValue(0, c))))
+    End Sub
+
+    <Fact>
+    Public Sub SafetyStock_ListsWhatFallsUnderItsMinimumOrPassesItsMaximum()
+        Clear()
+        Stock("II", S1, 10D, 1000D, Today)
+        Exec("DELETE FROM IM_tblSafetyStock WHERE MRowID = 'T9MSL'")
+        Exec("INSERT INTO IM_tblSafetyStock (MRowID, MenuID, Date1, Date2) VALUES ('T9MSL', 'IML', CURDATE() - INTERVAL 1 DAY, CURDATE() + INTERVAL 1 DAY)")
+        Exec("INSERT INTO IM_tblSafetyStockItem (MRowID, ItemID, MinQty, MaxQty) VALUES ('T9MSL', '" & Item & "', 12, 15)")
+        Dim cols = {"ItemID", "ShortValue", "OverValue"}
+        ' Under its minimum of 12 by 2; a maximum of 8 passed by 2 shows only when over-maximum rows are asked for.
+        Assert.Equal({Item & " 2 0"}, Report("IM_rpt20Safety", cols, "", Today, "", "%", "%", Item, 0, 1, 1, 1, 0, 0, 0, 0, 1, "T9M"))
+        Exec("UPDATE IM_tblSafetyStockItem SET MinQty = 5, MaxQty = 8 WHERE MRowID = 'T9MSL'")
+        Assert.Empty(Report("IM_rpt20Safety", cols, "", Today, "", "%", "%", Item, 0, 1, 1, 1, 0, 0, 0, 0, 1, "T9M"))
+        Assert.Equal({Item & " 0 2"}, Report("IM_rpt20Safety", cols, "", Today, "", "%", "%", Item, 0, 3, 1, 1, 0, 0, 0, 0, 1, "T9M"))
+    End Sub
+
+    <Fact>
+    Public Sub TransferOutTrial_KeepsWhatTransfersInHaveNotTakenYet()
+        Clear()
+        Stock("II", S1, 10D, 1000D, Today)
+        Dim ixID = CStr(Move("IX", S1, "", 8D).ListPosition()("MRowID"))
+        Dim take = Sub(qty As Decimal)
+                       Move("IN", "", S2, 0D, Sub(n)
+                                                   Dim line = n.ItemNew()
+                                                   line("ItemID") = Item : line("StoreID2") = S2 : line("IvmAcctID") = Acct : line("QtyUM1") = qty : line("IXMRowID") = ixID
+                                               End Sub)
+                   End Sub
+        take(5D)
+        Dim cols = {"ItemID", "RQtyUM1", "CQtyUM1", "DQtyUM1"}
+        Assert.Equal({Item & " 8 5 3"}, Report("IM_rpt44IXtrial", cols, "", Today, Today, "%", "%", Item, "%", "%", 3, 0, 1, "T9M"))
+        take(3D)
+        ' Fully taken in: gone from what is left (3), still there among what was made in the period (2).
+        Assert.Empty(Report("IM_rpt44IXtrial", cols, "", Today, Today, "%", "%", Item, "%", "%", 3, 0, 1, "T9M"))
+        Assert.Equal({Item & " 8 8 0"}, Report("IM_rpt44IXtrial", cols, "", Today, Today, "%", "%", Item, "%", "%", 2, 0, 1, "T9M"))
+    End Sub
+
+    <Fact>
+    Public Sub RequisitionTrial_SplitsWhatWasCarriedOutBeforeAndWithinThePeriod()
+        Clear()
+        Dim rs As New IM_clsRequire With {.Trans = New JS_clsTrans With {.TransID = "IS"}, .iSave = 2, .SessionID = JS_Funs.JS_NewID}
+        rs.ListLoad(" WHERE (1=0)")
+        rs.ListAdd()("DocumentDate") = Today.AddDays(-3)
+        rs.ItemLoad(True)
+        Dim line = rs.ItemNew()
+        line("ItemID") = Item : line("StoreID") = S1 : line("QtyUM1") = 6D
+        Assert.True(rs.ItemSave() AndAlso rs.ListSave())
+        rs.ItemLoad(False)
+        Dim rsLine = CStr(rs.ItemData.Rows(0)("RowID"))
+        Stock("II", S1, 10D, 1000D, Today.AddDays(-3))
+        Stock("IE", S1, 1D, 0D, Today.AddDays(-2), rsLine)
+        Stock("IE", S1, 2D, 0D, Today, rsLine)
+        Dim cols = {"ItemID", "RQtyUM1", "AQtyUM1", "CQtyUM1", "DQtyUM1"}
+        Assert.Equal({Item & " 6 1 2 3"}, Report("IM_rpt42IStrial", cols, "", Today.AddDays(-1), Today, "%", "%", "%", "%", "%", "%", Item, "%", "%", 3, 0, 1, "T9M"))
+        ' Made before the period: left out when only the requisitions made in it are asked for.
+        Assert.Empty(Report("IM_rpt42IStrial", cols, "", Today.AddDays(-1), Today, "%", "%", "%", "%", "%", "%", Item, "%", "%", 2, 0, 1, "T9M"))
     End Sub
 End Class

@@ -145,7 +145,7 @@ BEGIN
                t.LotID, t.QtyUM1, t.QtyUM2, t.QtyUM3, t.CostAmt, t.StoreID1, t.StoreID2, t.LocalID1, t.LocalID2, t.IvmAcctID, t.IsFixed, t.IsScale,
                t.IdentityID, t.RdRowID, t.Remark1, t.Remark2, t.ViewF3ID, t.iRow
           FROM IM_tmpMoveItem t
-         WHERE t.SessionID = SessionID AND t.IsDel = 0;
+         WHERE t.SessionID = SessionID AND t.IsDel = 0 AND t.ItemID <> '';
         DELETE t FROM IM_tmpMoveItem t WHERE t.SessionID = SessionID;
     END IF;
     CALL IM_spMove_Post(vID, TransID);

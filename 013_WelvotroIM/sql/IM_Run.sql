@@ -316,6 +316,8 @@ BEGIN
     CALL IM_spInsideItem_Out();
 END //
 
+-- The lines staged under SessionID by the identity labels (IdentityID) and by the scale (SS_tmpItemScale, weighed lines: IsScale; the
+-- item is the first part of ViewI3ID).
 CREATE PROCEDURE IM_spInsideItem_GSS(IN SessionID VARCHAR(20))
 BEGIN
     DROP TEMPORARY TABLE IF EXISTS IM_ttLines2;
@@ -324,6 +326,12 @@ BEGIN
            t.LotID, t.QtyUM1, t.QtyUM2, t.QtyUM3, t.CostAmt, t.StoreID, t.LocalID, t.IvmAcctID, t.OffAcctID, t.ProjID, t.JobID, t.CostID,
            t.MachineID, t.SpotID, t.Remark1, t.Remark2, t.IsFixed, t.IsImp, t.IsScale, t.IdentityID, t.RdRowID, t.ViewF3ID, t.iRow
       FROM IM_tmpEntryItem t WHERE t.SessionID = SessionID AND t.IsDel = 0 AND t.IdentityID <> '';
+    INSERT INTO IM_ttLines2 (RowID, MRowID, SOMRowID, MPMRowID, MOMRowID, EOMRowID, IRSRowID, SODRowID, ItemID, ColorID, SizeID, AbcID, LotID,
+           QtyUM1, QtyUM2, QtyUM3, CostAmt, StoreID, LocalID, IvmAcctID, OffAcctID, ProjID, JobID, CostID, MachineID, SpotID, Remark1, Remark2,
+           IsFixed, IsImp, IsScale, IdentityID, RdRowID, ViewF3ID, iRow)
+    SELECT LEFT(REPLACE(UUID(), '-', ''), 20), '', '', '', '', '', '', '', SUBSTRING_INDEX(s.ViewI3ID, '|', 1), '', '', s.AbcID, '', s.QtyUM1,
+           s.QtyUM2, s.QtyUM3, 0, s.StoreID, s.LocalID, '', '', '', '', '', '', '', '', '', 0, 0, 1, '', s.RdRowID, '', s.RowNo
+      FROM SS_tmpItemScale s WHERE s.SessionID = SessionID AND s.ViewI3ID <> '';
     CALL IM_spInsideItem_Out();
 END //
 
