@@ -115,7 +115,7 @@ BEGIN
 END //
 
 -- The note's lines with their order links and remarks and the item's name and units (IsTemp: those staged under the session
--- given as MRowID in SM_tblDeliveryTmp).
+-- given as MRowID in SM_tblDeliveryTmp). The flags come as numbers: the union makes them TINYINT(4), which a new line would leave null.
 CREATE PROCEDURE SM_spDeliveryItem_Load(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN MRowID VARCHAR(20), IN IsTemp BOOLEAN)
 BEGIN
     SELECT d.RowID, d.MRowID, d.SOMRowID, d.SODRowID, d.IRSRowID, d.SIMRowID, d.ItemID,
@@ -127,7 +127,8 @@ BEGIN
            d.OrglAmt, d.BaseAmt, d.PercentDis, d.OrglAmtDis, d.BaseAmtDis, d.OrglAmtBefVat, d.BaseAmtBefVat, d.VatID, d.OrglAmtVat,
            d.BaseAmtVat, d.OrglAmtBefVat + d.OrglAmtVat AS OrglAmtAftVat, d.BaseAmtBefVat + d.BaseAmtVat AS BaseAmtAftVat, d.StoreID,
            d.LocalID, d.IvmAcctID, d.OffAcctID, d.SaleAcctID, d.DisAcctID, d.ProjID, d.SignalID, '' AS FrameID, 0 AS iLocked,
-           d.IsScale, d.IsFixed, d.IsGift, d.RdRowID, d.CostUM1, d.CostUM2, d.CostAmt, d.Remark1, d.Remark2, d.Label, d.iRow
+           CAST(d.IsScale AS SIGNED) AS IsScale, CAST(d.IsFixed AS SIGNED) AS IsFixed, CAST(d.IsGift AS SIGNED) AS IsGift, d.RdRowID,
+           d.CostUM1, d.CostUM2, d.CostAmt, d.Remark1, d.Remark2, d.Label, d.iRow
       FROM (SELECT t.RowID, t.MRowID, t.SOMRowID, t.SODRowID, t.IRSRowID, t.SIMRowID, t.ItemID, t.ColorID, t.SizeID, t.AbcID, t.LotID,
                    t.IdentityID, t.UMID, t.QtyUM, t.QtyUM1, t.QtyUM2, t.QtyUM3, t.UnitUM, t.OrglAmt, t.BaseAmt, t.PercentDis, t.OrglAmtDis,
                    t.BaseAmtDis, t.OrglAmtBefVat, t.BaseAmtBefVat, t.VatID, t.OrglAmtVat, t.BaseAmtVat, t.StoreID, t.LocalID, t.IvmAcctID,

@@ -11,6 +11,8 @@ Partial Public Class SM_frmDelivery
         ' The ReceiverID column's editor must be a JS_SearchX; otherwise TryCast yields Nothing
         ' and the AddHandler below fails.
         Dim cboReceiverID As JS_SearchX = TryCast(dgvCom.Columns("ReceiverID").ColumnEdit, JS_SearchX)
+        ' The first object list made in a session loads JS_dtObject, which the queries below read.
+        Dim oObject As New CL_slkObjectList
 
         ' Field(Of Boolean) throws on DBNull, so IsCustomer, IsEmployee and IsDepartment must
         ' never be null in JS_dtObject.
