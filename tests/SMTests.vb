@@ -148,6 +148,37 @@ Public Class SMTests
         Assert.Equal(Staff & " " & Item & " 5", Cell(reopened, "dgvItem", "ReceiverID") & " " & Cell(reopened, "dgvItem", "ItemID") & " " & Cell(reopened, "dgvItem", "SaleCom"))
     End Sub
 
+    ' The sales note as the user enters it: the customer, the salesman, payment and accounts, an item line (store, VAT and
+    ' accounts from the item, the discount account typed); saved, it comes back with its line on reopen.
+    <Fact>
+    Public Sub Delivery_SavesTheNoteEnteredOnTheScreenAndItComesBackOnReopen()
+        Clear()
+        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('131T7', 'Phải thu thử', 3), ('3331T7', 'Thuế thử', 4), ('641T7', 'Chi phí thử', 0), " &
+             "('156T7', 'Hàng thử', 5), ('632T7', 'Giá vốn thử', 0), ('511T7', 'Doanh thu thử', 6), ('521T7', 'Chiết khấu thử', 0)")
+        Exec("INSERT IGNORE INTO CL_tblStoreList (StoreID, StoreName1, BranchID) VALUES ('T7K', 'Kho thử', '" & JS_BranchID & "')")
+        Exec("INSERT IGNORE INTO CL_tblVatList (VatID, VatName1, IsOutput) VALUES ('T7V', 'Không thuế thử', 1)")
+        Exec("UPDATE CL_tblItemList SET StoreID = 'T7K', VatID2 = 'T7V', IvmAcctID = '156T7', CostAcctID = '632T7', SaleAcctID = '511T7' WHERE ItemID = '" & Item & "'")
+        JS_dtAcct = Nothing : JS_dtStore = Nothing : JS_dtVat = Nothing
+        Dim screen = Session.Open("SI")
+        Session.Press(screen, "btnAdd")
+        For Each box In {"slkObjectID", "slkDebtObjID"}
+            Session.Enter(screen, box, Customer)
+        Next
+        Session.Enter(screen, "txtMemo1", "T7 phiếu bán")
+        Session.Enter(screen, "slkStaffID", Staff)
+        Session.Enter(screen, "cmbPaymentID", Pay)
+        Session.Enter(screen, "cmbDebtAcctID", "131T7")
+        Session.Enter(screen, "cmbVatAcctID", "3331T7")
+        Session.Enter(screen, "cmbCostAcctID", "641T7")
+        Line(screen, "dgvItem", "ItemID", Item)
+        Session.Find(Of GridView)(screen, "dgvAcct").SetRowCellValue(0, "DisAcctID", "521T7")
+        Line(screen, "dgvItem", "QtyUM", 2D, "UnitUM", 100D)
+        Save(screen)
+        Dim reopened = Session.Open("SI")
+        Pick(reopened, "ObjectID", Customer)
+        Assert.Equal(Item & " 2 200 T7K", Cell(reopened, "dgvItem", "ItemID") & " " & Cell(reopened, "dgvItem", "QtyUM") & " " & Cell(reopened, "dgvItem", "BaseAmt") & " " & Cell(reopened, "dgvItem", "StoreID"))
+    End Sub
+
     Private Shared Function Proc(name As String, ParamArray paras As Object()) As DataTable
         With JS_SVR
             .SqlCmdType = CommandType.StoredProcedure
