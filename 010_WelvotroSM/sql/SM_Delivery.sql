@@ -147,6 +147,26 @@ BEGIN
      ORDER BY d.iRow;
 END //
 
+-- The lines of document DataID (a note picked in the inherit dialog) as new lines of the note being entered: new row IDs, no note,
+-- order or return links, the item's name and units as SM_spDeliveryItem_Load gives them.
+CREATE PROCEDURE SM_spDeliveryItem_IHR(IN DataID VARCHAR(20), IN EntryID VARCHAR(20), IN TransID2 VARCHAR(10))
+BEGIN
+    SELECT LEFT(REPLACE(UUID(), '-', ''), 20) AS RowID, '' AS MRowID, '' AS SOMRowID, '' AS SODRowID, '' AS IRSRowID, '' AS SIMRowID,
+           o.ItemID, IFNULL(i.ItemName1, '') AS ItemName1, IFNULL(i.ItemName1, '') AS CellHint, IFNULL(i.iItem, 0) AS iItem,
+           o.ColorID, o.SizeID, o.AbcID, o.LotID, '' AS LotNo, o.IdentityID, o.UMID, IFNULL(i.UMID1, '') AS UMID1,
+           IFNULL(i.UMID2, '') AS UMID2, IFNULL(i.UMID3, '') AS UMID3, IFNULL(i.Factor, 1) AS Factor, IFNULL(i.Factor1, 1) AS Factor1,
+           IFNULL(i.Factor3, 1) AS Factor3, IFNULL(i.iDecUM, 0) AS iDecUM, IFNULL(i.iDecUM1, 0) AS iDecUM1, IFNULL(i.iDecUM2, 0) AS iDecUM2,
+           IFNULL(i.iDecUM3, 0) AS iDecUM3, o.QtyUM, o.QtyUM1, o.QtyUM2, o.QtyUM3, o.UnitUM, o.OrglAmt, o.BaseAmt, o.PercentDis,
+           o.OrglAmtDis, o.BaseAmtDis, o.OrglAmtBefVat, o.BaseAmtBefVat, o.VatID, o.OrglAmtVat, o.BaseAmtVat,
+           o.OrglAmtBefVat + o.OrglAmtVat AS OrglAmtAftVat, o.BaseAmtBefVat + o.BaseAmtVat AS BaseAmtAftVat, o.StoreID, o.LocalID,
+           o.IvmAcctID, o.OffAcctID, o.SaleAcctID, o.DisAcctID, o.ProjID, o.SignalID, '' AS FrameID, 0 AS iLocked,
+           CAST(o.IsScale AS SIGNED) AS IsScale, CAST(o.IsFixed AS SIGNED) AS IsFixed, CAST(o.IsGift AS SIGNED) AS IsGift, '' AS RdRowID,
+           o.CostUM1, o.CostUM2, o.CostAmt, IFNULL(b.Remark1, '') AS Remark1, IFNULL(b.Remark2, '') AS Remark2, IFNULL(b.Label, '') AS Label, o.iRow
+      FROM SM_tblDeliveryItem o LEFT JOIN SM_tblDeliverySub b ON b.RowID = o.RowID LEFT JOIN CL_tblItemList i ON i.ItemID = o.ItemID
+     WHERE o.MRowID = DataID
+     ORDER BY o.iRow;
+END //
+
 -- The note's commissions with the receiver's name (IsTmp is 0 from the screens: the saved ones).
 CREATE PROCEDURE SM_spDeliveryCom_Load(IN MRowID VARCHAR(20), IN IsTmp TINYINT)
 BEGIN

@@ -174,6 +174,24 @@ BEGIN
      ORDER BY d.iRow;
 END //
 
+-- The lines of order DataID (picked in the inherit dialog) as new lines of the order being entered: new row IDs, no order or quotation
+-- links, the item's name and units as SM_spOrderItem_Load gives them.
+CREATE PROCEDURE SM_spOrderItem_IHR(IN DataID VARCHAR(20), IN EntryID VARCHAR(20))
+BEGIN
+    SELECT LEFT(REPLACE(UUID(), '-', ''), 20) AS RowID, '' AS MRowID, '' AS SOMRowID, '' AS SQMRowID, '' AS SODRowID, '' AS SQDRowID,
+           o.DevDate, o.LtdDate, o.StoreID, o.ItemID, IFNULL(i.ItemName1, '') AS ItemName1, IFNULL(i.ItemName1, '') AS CellHint,
+           IFNULL(i.iItem, 0) AS iItem, o.ColorID, o.SizeID, o.AbcID, o.UMID, IFNULL(i.UMID1, '') AS UMID1, IFNULL(i.UMID2, '') AS UMID2,
+           IFNULL(i.UMID3, '') AS UMID3, IFNULL(i.Factor, 1) AS Factor, IFNULL(i.Factor1, 1) AS Factor1, IFNULL(i.Factor3, 1) AS Factor3,
+           IFNULL(i.iDecUM, 0) AS iDecUM, IFNULL(i.iDecUM1, 0) AS iDecUM1, IFNULL(i.iDecUM2, 0) AS iDecUM2, IFNULL(i.iDecUM3, 0) AS iDecUM3,
+           '' AS FrameID, 0 AS iLocked, o.QtyUM, o.QtyUM1, o.QtyUM2, o.QtyUM3, o.UnitUM, o.OrglAmt, o.BaseAmt, o.PercentDis, o.OrglAmtDis,
+           o.BaseAmtDis, o.OrglAmtBefVat, o.BaseAmtBefVat, o.VatID, o.OrglAmtVat, o.BaseAmtVat, o.OrglAmtBefVat + o.OrglAmtVat AS OrglAmtAftVat,
+           o.BaseAmtBefVat + o.BaseAmtVat AS BaseAmtAftVat, o.Margin1, o.Margin2, o.Remark1, o.Remark2, o.SignalID,
+           o.IsReserve <> 0 AS IsReserve, o.Label, o.iRow, CONCAT(o.ItemID, '|', o.ColorID, '|', o.SizeID) AS ViewI3ID
+      FROM SM_tblOrderItem o LEFT JOIN CL_tblItemList i ON i.ItemID = o.ItemID
+     WHERE o.MRowID = DataID
+     ORDER BY o.iRow;
+END //
+
 -- The order of number SOID (SM_clsOrder.ListGet, MM_clsMaster.InfoSO_Get, ...).
 CREATE PROCEDURE SM_spOrder_Get(IN SOID VARCHAR(50))
 BEGIN
