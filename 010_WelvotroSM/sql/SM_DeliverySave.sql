@@ -230,3 +230,42 @@ BEGIN
 END //
 
 DELIMITER ;
+
+-- The freight of the notes (SM_clsDeliveryFee, menu SRT): per note of the customer and truck in the dates, its weight in the unit
+-- given (lines sold in it, or in the item's second unit when that is it) with the fee per unit and amount entered for it.
+CREATE TABLE SM_tblDeliveryFee (
+    MRowID      VARCHAR(20)   NOT NULL PRIMARY KEY,
+    Content     VARCHAR(250)  NOT NULL DEFAULT '',
+    QtyKG       DECIMAL(18,4) NOT NULL DEFAULT 0,
+    FeeKG       DECIMAL(18,4) NOT NULL DEFAULT 0,
+    FeeAmt      DECIMAL(18,4) NOT NULL DEFAULT 0,
+    CreatorID   VARCHAR(20)   NOT NULL DEFAULT '',
+    CreatedDate DATETIME      NOT NULL DEFAULT CURRENT_TIMESTAMP
+);
+
+DELIMITER //
+CREATE PROCEDURE SM_spDeliveryFee_Load(IN MenuID VARCHAR(10), IN UserID VARCHAR(20), IN Date1 DATETIME, IN Date2 DATETIME,
+    IN ObjectID VARCHAR(50), IN TruckID VARCHAR(50), IN UMID VARCHAR(50))
+BEGIN
+    SELECT e.MRowID, e.DocumentID, e.DocumentDate, e.ObjectID, IFNULL(o.ObjectName1, '') AS ObjectName1, IFNULL(v.DevTruckID, '') AS TruckID,
+           IFNULL(f.Content, '') AS Content,
+           IFNULL(f.QtyKG, (SELECT IFNULL(SUM(CASE WHEN d.UMID = UMID THEN d.QtyUM WHEN i.UMID2 = UMID THEN d.QtyUM2 ELSE 0 END), 0)
+                              FROM SM_tblDeliveryItem d LEFT JOIN CL_tblItemList i ON i.ItemID = d.ItemID WHERE d.MRowID = e.MRowID)) AS QtyKG,
+           IFNULL(f.FeeKG, 0) AS FeeKG, IFNULL(f.FeeAmt, 0) AS FeeAmt
+      FROM GA_tblEntry e JOIN SM_tblDelivery s ON s.MRowID = e.MRowID
+      LEFT JOIN GA_tblEntryDev v ON v.MRowID = e.MRowID AND v.SessionID = ''
+      LEFT JOIN CL_tblObjectList o ON o.ObjectID = e.ObjectID
+      LEFT JOIN SM_tblDeliveryFee f ON f.MRowID = e.MRowID
+     WHERE e.DocumentDate >= DATE(Date1) AND e.DocumentDate < DATE(Date2) + INTERVAL 1 DAY
+       AND (IFNULL(ObjectID, '') = '' OR e.ObjectID = ObjectID) AND (IFNULL(TruckID, '') = '' OR v.DevTruckID = TruckID)
+     ORDER BY e.DocumentDate, e.DocumentID;
+END //
+
+CREATE PROCEDURE SM_spDeliveryFee_Save(IN MRowID VARCHAR(20), IN Content VARCHAR(250), IN QtyKG DECIMAL(18,4), IN FeeKG DECIMAL(18,4),
+    IN FeeAmt DECIMAL(18,4), IN CreatorID VARCHAR(20))
+BEGIN
+    REPLACE INTO SM_tblDeliveryFee (MRowID, Content, QtyKG, FeeKG, FeeAmt, CreatorID)
+    VALUES (MRowID, IFNULL(Content, ''), IFNULL(QtyKG, 0), IFNULL(FeeKG, 0), IFNULL(FeeAmt, 0), IFNULL(CreatorID, ''));
+END //
+
+DELIMITER ;
