@@ -115,7 +115,7 @@ BEGIN
 END //
 
 -- The note's lines with their order links and remarks and the item's name and units (IsTemp: those staged under the session
--- given as MRowID in SM_tblDeliveryTmp).
+-- given as MRowID in SM_tblDeliveryTmp). The flags come as numbers: the union makes them TINYINT(4), which a new line would leave null.
 CREATE PROCEDURE SM_spDeliveryItem_Load(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN MRowID VARCHAR(20), IN IsTemp BOOLEAN)
 BEGIN
     SELECT d.RowID, d.MRowID, d.SOMRowID, d.SODRowID, d.IRSRowID, d.SIMRowID, d.ItemID,
@@ -127,7 +127,8 @@ BEGIN
            d.OrglAmt, d.BaseAmt, d.PercentDis, d.OrglAmtDis, d.BaseAmtDis, d.OrglAmtBefVat, d.BaseAmtBefVat, d.VatID, d.OrglAmtVat,
            d.BaseAmtVat, d.OrglAmtBefVat + d.OrglAmtVat AS OrglAmtAftVat, d.BaseAmtBefVat + d.BaseAmtVat AS BaseAmtAftVat, d.StoreID,
            d.LocalID, d.IvmAcctID, d.OffAcctID, d.SaleAcctID, d.DisAcctID, d.ProjID, d.SignalID, '' AS FrameID, 0 AS iLocked,
-           d.IsScale, d.IsFixed, d.IsGift, d.RdRowID, d.CostUM1, d.CostUM2, d.CostAmt, d.Remark1, d.Remark2, d.Label, d.iRow
+           CAST(d.IsScale AS SIGNED) AS IsScale, CAST(d.IsFixed AS SIGNED) AS IsFixed, CAST(d.IsGift AS SIGNED) AS IsGift, d.RdRowID,
+           d.CostUM1, d.CostUM2, d.CostAmt, d.Remark1, d.Remark2, d.Label, d.iRow
       FROM (SELECT t.RowID, t.MRowID, t.SOMRowID, t.SODRowID, t.IRSRowID, t.SIMRowID, t.ItemID, t.ColorID, t.SizeID, t.AbcID, t.LotID,
                    t.IdentityID, t.UMID, t.QtyUM, t.QtyUM1, t.QtyUM2, t.QtyUM3, t.UnitUM, t.OrglAmt, t.BaseAmt, t.PercentDis, t.OrglAmtDis,
                    t.BaseAmtDis, t.OrglAmtBefVat, t.BaseAmtBefVat, t.VatID, t.OrglAmtVat, t.BaseAmtVat, t.StoreID, t.LocalID, t.IvmAcctID,
@@ -144,6 +145,26 @@ BEGIN
              WHERE NOT IsTemp AND o.MRowID = MRowID) d
       LEFT JOIN CL_tblItemList i ON i.ItemID = d.ItemID
      ORDER BY d.iRow;
+END //
+
+-- The lines of document DataID (a note picked in the inherit dialog) as new lines of the note being entered: new row IDs, no note,
+-- order or return links, the item's name and units as SM_spDeliveryItem_Load gives them.
+CREATE PROCEDURE SM_spDeliveryItem_IHR(IN DataID VARCHAR(20), IN EntryID VARCHAR(20), IN TransID2 VARCHAR(10))
+BEGIN
+    SELECT LEFT(REPLACE(UUID(), '-', ''), 20) AS RowID, '' AS MRowID, '' AS SOMRowID, '' AS SODRowID, '' AS IRSRowID, '' AS SIMRowID,
+           o.ItemID, IFNULL(i.ItemName1, '') AS ItemName1, IFNULL(i.ItemName1, '') AS CellHint, IFNULL(i.iItem, 0) AS iItem,
+           o.ColorID, o.SizeID, o.AbcID, o.LotID, '' AS LotNo, o.IdentityID, o.UMID, IFNULL(i.UMID1, '') AS UMID1,
+           IFNULL(i.UMID2, '') AS UMID2, IFNULL(i.UMID3, '') AS UMID3, IFNULL(i.Factor, 1) AS Factor, IFNULL(i.Factor1, 1) AS Factor1,
+           IFNULL(i.Factor3, 1) AS Factor3, IFNULL(i.iDecUM, 0) AS iDecUM, IFNULL(i.iDecUM1, 0) AS iDecUM1, IFNULL(i.iDecUM2, 0) AS iDecUM2,
+           IFNULL(i.iDecUM3, 0) AS iDecUM3, o.QtyUM, o.QtyUM1, o.QtyUM2, o.QtyUM3, o.UnitUM, o.OrglAmt, o.BaseAmt, o.PercentDis,
+           o.OrglAmtDis, o.BaseAmtDis, o.OrglAmtBefVat, o.BaseAmtBefVat, o.VatID, o.OrglAmtVat, o.BaseAmtVat,
+           o.OrglAmtBefVat + o.OrglAmtVat AS OrglAmtAftVat, o.BaseAmtBefVat + o.BaseAmtVat AS BaseAmtAftVat, o.StoreID, o.LocalID,
+           o.IvmAcctID, o.OffAcctID, o.SaleAcctID, o.DisAcctID, o.ProjID, o.SignalID, '' AS FrameID, 0 AS iLocked,
+           CAST(o.IsScale AS SIGNED) AS IsScale, CAST(o.IsFixed AS SIGNED) AS IsFixed, CAST(o.IsGift AS SIGNED) AS IsGift, '' AS RdRowID,
+           o.CostUM1, o.CostUM2, o.CostAmt, IFNULL(b.Remark1, '') AS Remark1, IFNULL(b.Remark2, '') AS Remark2, IFNULL(b.Label, '') AS Label, o.iRow
+      FROM SM_tblDeliveryItem o LEFT JOIN SM_tblDeliverySub b ON b.RowID = o.RowID LEFT JOIN CL_tblItemList i ON i.ItemID = o.ItemID
+     WHERE o.MRowID = DataID
+     ORDER BY o.iRow;
 END //
 
 -- The note's commissions with the receiver's name (IsTmp is 0 from the screens: the saved ones).
