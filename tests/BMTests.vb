@@ -148,9 +148,10 @@ Public Class BMTests
         Session.Enter(screen, "cmbPeriodID1", JS_PeriodID)
         Session.Enter(screen, "cmbPeriodID2", JS_PeriodID)
         Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
-        Dim row = Function() String.Join(" ", {"BudgetValue", "ImplmValue", "ActualValue", "ImplmRm", "ActualRm"}.Select(Function(c) CDec(grid.GetRowCellValue(0, c)).ToString("0")))
+        ' Other tests' orders in the period show as items with no plan: the item's own row is read.
+        Dim row = Function() String.Join(" ", {"BudgetValue", "ImplmValue", "ActualValue", "ImplmRm", "ActualRm"}.Select(Function(c) CDec(grid.GetRowCellValue(
+            Enumerable.Range(0, grid.RowCount).Single(Function(n) "BMTI".Equals(grid.GetRowCellValue(n, "DetailID"))), c)).ToString("0")))
         Session.Press(screen, "btnGrid")
-        Assert.Equal(1, grid.RowCount)
         Assert.Equal("1000000 400000 250000 600000 750000", row())
         Session.Find(Of Welvotro.AP.AP_Option2)(screen, "AP_Option21").Value = 2
         Session.Press(screen, "btnGrid")
