@@ -141,7 +141,7 @@ Public Class BMTests
         Exec("INSERT INTO SM_tblOrder (MRowID, OrderDate, BranchID) SELECT 'BMO1', " & p & ", 'CN01'")
         Exec("INSERT INTO SM_tblOrderItem (RowID, MRowID, ItemID, DevDate, BaseAmtBefVat) SELECT 'BMO1', 'BMO1', 'BMTI', DATE_ADD(" & p & ", INTERVAL 40 DAY), 400000")
         Exec("INSERT INTO GA_tblEntry (MRowID, DocumentDate, BranchID, TransID) SELECT 'BMG1', " & p & ", 'CN01', 'SV'")
-        Exec("INSERT INTO IM_tblEntryItem (RowID, ItemID) VALUES ('BMI1', 'BMTI')")
+        Exec("INSERT INTO IM_tblEntryItem (RowID, MRowID, ItemID) VALUES ('BMI1', 'BMG1', 'BMTI')")
         Exec("INSERT INTO SM_tblInvoiceItem (RowID, MRowID, BaseAmtBefVat) VALUES ('BMI1', 'BMG1', 250000)")
         Dim screen = Session.Open("BM62")
         Session.Enter(screen, "cmbApplyID", "IT")
