@@ -43,6 +43,8 @@ Public Class SqlSvr
     Private Shared Settings As Dictionary(Of String, String)
     ''' <summary>Each procedure's parameters (name, IN/OUT/INOUT), by database and name.</summary>
     Private Shared ReadOnly ProcCache As New Dictionary(Of String, List(Of KeyValuePair(Of String, String)))(StringComparer.OrdinalIgnoreCase)
+    ''' <summary>The databases whose procedures are all in ProcCache.</summary>
+    Private Shared ReadOnly ProcLoaded As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
 
 #Region "Parameters"
     Public Sub SqlParaClear()
@@ -303,6 +305,25 @@ Public Class SqlSvr
         SyncLock ProcCache
             Dim list As List(Of KeyValuePair(Of String, String)) = Nothing
             If ProcCache.TryGetValue(key, list) Then Return list
+            ' information_schema reads the parameters of every procedure of the server at each question, so the first
+            ' question of a database takes them all at once; a procedure made later is asked for by its name below.
+            If ProcLoaded.Add(cnn.Database) Then
+                For Each text As String In {"SELECT ROUTINE_NAME, NULL, NULL FROM information_schema.ROUTINES WHERE ROUTINE_SCHEMA=DATABASE() AND ROUTINE_TYPE='PROCEDURE'",
+                                 "SELECT SPECIFIC_NAME, PARAMETER_NAME, PARAMETER_MODE FROM information_schema.PARAMETERS " &
+                                 "WHERE SPECIFIC_SCHEMA=DATABASE() AND ROUTINE_TYPE='PROCEDURE' AND ORDINAL_POSITION>0 ORDER BY SPECIFIC_NAME, ORDINAL_POSITION"}
+                    Using cmd As New MySqlCommand(text, cnn), rd As MySqlDataReader = cmd.ExecuteReader()
+                        While rd.Read()
+                            Dim proc As String = cnn.Database & "." & rd.GetString(0)
+                            If rd.IsDBNull(1) Then
+                                ProcCache(proc) = New List(Of KeyValuePair(Of String, String))
+                            ElseIf ProcCache.ContainsKey(proc) Then
+                                ProcCache(proc).Add(New KeyValuePair(Of String, String)(rd.GetString(1), rd.GetString(2)))
+                            End If
+                        End While
+                    End Using
+                Next
+                If ProcCache.TryGetValue(key, list) Then Return list
+            End If
             list = New List(Of KeyValuePair(Of String, String))
             Dim found As Boolean = False
             Using cmd As New MySqlCommand("SELECT p.PARAMETER_NAME, p.PARAMETER_MODE FROM information_schema.ROUTINES r " &
