@@ -31,6 +31,7 @@ Public Class MZTests
         Exec("DELETE FROM MZ_tblInputUnit WHERE Memo1 = 'T9Z'")
         Exec("DELETE FROM MZ_tblUnfinishedF WHERE FItemID = '" & Product & "'")
         Exec("DELETE FROM MZ_tblUnfinishedR WHERE ItemID = '" & Product & "'")
+        Exec("DELETE FROM MZ_tblRealCost WHERE ItemID = '" & Product & "'")
         JS_dtItem = Nothing
     End Sub
 
@@ -184,5 +185,64 @@ Public Class MZTests
         End Using
         Assert.Equal({"40 20 8"}, Rows("SELECT CONCAT(ROUND(CostAmt1), ' ', ROUND(CostAmt2), ' ', ROUND(CostAmt7)) FROM MZ_tblNormCost WHERE ItemID = '" & Product & "' AND Date2 = '2026-09-30'"))
         Assert.Equal({"68"}, Rows("SELECT CONCAT(ROUND(CostAmt), '') FROM IM_tblEntryItem WHERE RowID = 'T9ZN1'"))
+    End Sub
+
+    ' MZ93: J9Z's 700 of materials in the period go to 1541 by a general entry that the save writes; a second calculation finds
+    ' nothing left to carry for J9Z.
+    <Fact>
+    Public Sub Closing_SavesTheCarryingAsAnEntryAndARecalculationFindsItDone()
+        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1) VALUES ('1541', 'Chi phí SXKD dở dang'), ('6211', 'Chi phí NVL trực tiếp')")
+        JS_dtAcct = Nothing
+        Dim screen = Session.Open("MZ93")
+        Dim period = Session.Find(Of Control)(screen, "cmbPeriodID").Text
+        Exec("DELETE d FROM GA_tblEntryDetail d JOIN GA_tblEntry e ON e.MRowID = d.MRowID WHERE e.SysID = 'SX' OR e.MRowID = 'T9ZS'")
+        Exec("DELETE FROM GA_tblEntry WHERE SysID = 'SX' OR MRowID = 'T9ZS'")
+        Exec("INSERT INTO GA_tblEntry (MRowID, DocumentDate, TransID) VALUES ('T9ZS', '" & period.Replace("/", "-") & "-10', 'GA')")
+        Exec("INSERT INTO GA_tblEntryDetail (RowID, MRowID, AccountID, Debit, JobID) VALUES ('T9ZS1', 'T9ZS', '6211', 700, 'J9Z')")
+        Session.Enter(screen, "cmb154", "1541")
+        Session.Enter(screen, "txtDocumentID", "T9ZSX")
+        Session.Press(screen, "btnAdd")
+        Session.Press(screen, "btnSave")
+        Assert.Equal({"1541 700 0", "6211 0 700"}, Rows("SELECT CONCAT(d.AccountID, ' ', ROUND(d.Debit), ' ', ROUND(d.Credit)) FROM GA_tblEntry e " &
+            "JOIN GA_tblEntryDetail d ON d.MRowID = e.MRowID WHERE e.SysID = 'SX' AND d.JobID = 'J9Z' ORDER BY d.AccountID"))
+        Session.Press(screen, "btnAdd")
+        Assert.Empty(Session.Find(Of Welvotro.GA.GA_clsEntry)(screen, "List").DetailData.Select("JobID = 'J9Z'"))
+    End Sub
+
+    ' MZ51: of T9ZP's 1000 finished in 2026/07 (600, 300, 100 by element), 50 was unfinished at the start and 60 is at the end, so the
+    ' period's costs are 620, 290, 100; 10 units cost 100 each, 1200 a box of 12.
+    <Fact>
+    Public Sub RealCostReport_ShowsThePeriodsCostsBetweenTheUnfinishedAtEitherEnd()
+        Clear()
+        Exec("INSERT INTO MZ_tblRealCost (Date1, Date2, JobID, ItemID, QtyUM1, CostAmt1, CostAmt2, CostAmt7) VALUES ('2026-07-01', '2026-07-31', 'J9Z', '" & Product & "', 10, 600, 300, 100)")
+        Exec("REPLACE INTO MZ_tblUnfinished (MRowID, PeriodID) VALUES ('T9ZU6', '2026/06'), ('T9ZU7', '2026/07')")
+        Exec("INSERT INTO MZ_tblUnfinishedF (MRowID, FItemID, JobID, QtyUM1U, CostAmt1, CostAmt2) VALUES ('T9ZU6', '" & Product & "', 'J9Z', 2, 40, 10), ('T9ZU7', '" & Product & "', 'J9Z', 3, 60, 0)")
+        Dim screen = Session.Open("MZ51")
+        CallByName(Session.Find(Of Object)(screen, "AP_PeriodDate1"), "PeriodID", CallType.Let, "2026/07")
+        Session.Press(screen, "btnGrid")
+        Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
+        Dim row = Enumerable.Range(0, grid.RowCount).Single(Function(i) CStr(grid.GetRowCellValue(i, "ItemID")) = Product)
+        Assert.Equal("50 620 290 100 60 1000 100 1200", String.Join(" ", {"CostAmtA", "CostAmtB1", "CostAmtB2", "CostAmtB7", "CostAmtC", "CostAmtD", "CostUM1", "CostUM2"}.Select(Function(c) CDec(grid.GetRowCellValue(row, c)).ToString("0.##"))))
+    End Sub
+
+    ' MZ11 from its screen: T9ZO orders 10 T9ZP and 4 came in from J9Z by the period's end; the calculation brings the 6 unfinished,
+    ' at J9Z, and the save keeps them under the new record.
+    <Fact>
+    Public Sub UnfinishedF_TheCalculationBringsTheOrdersUnfinishedAndTheSaveKeepsThem()
+        Clear()
+        Dim screen = Session.Open("MZ11")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "txtMemo1", "T9Z")
+        Dim day = Session.Find(Of Control)(screen, "cmbPeriodID").Text.Replace("/", "-") & "-05"
+        Exec("REPLACE INTO MM_tblOrder (MRowID, OrderID, OrderDate, BranchID) VALUES ('T9ZO', 'T9ZO', '" & day & "', '" & Session.Find(Of Control)(screen, "cmbBranchID").Text & "')")
+        Exec("REPLACE INTO MM_tblOrderF (RowID, MRowID, FItemID, QtyUM1) VALUES ('T9ZO1', 'T9ZO', '" & Product & "', 10)")
+        Exec("REPLACE INTO GA_tblEntry (MRowID, DocumentDate, TransID) VALUES ('T9ZOE', '" & day & "', 'II')")
+        Exec("REPLACE INTO IM_tblEntryItem (RowID, MRowID, MOMRowID, ItemID, JobID, QtyUM1, IsInput) VALUES ('T9ZOE1', 'T9ZOE', 'T9ZO', '" & Product & "', 'J9Z', 4, 1)")
+        Invoke(screen, "btnCalc_Click", screen, EventArgs.Empty)
+        Using Session.Answer(DialogResult.Cancel)
+            Session.Press(screen, "btnSave")
+        End Using
+        Assert.Equal({"6 J9Z"}, Rows("SELECT CONCAT(ROUND(f.QtyUM1U), ' ', f.JobID) FROM MZ_tblUnfinishedF f JOIN MZ_tblUnfinished u ON u.MRowID = f.MRowID " &
+            "WHERE u.Memo1 = 'T9Z' AND f.FItemID = '" & Product & "'"))
     End Sub
 End Class

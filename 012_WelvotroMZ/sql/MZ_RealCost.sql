@@ -1,7 +1,8 @@
 -- Real production cost (MZ_frmRealCost, MZ92): for each cost centre (JobID) the materials (621), labour (622) and overhead (627)
--- that the journal charged to it from Date1 to Date2, plus its unfinished cost of the period before (MZ11) less that of this period,
--- go to the products received into stock from it in the period, in proportion to quantity times the product's ratio of each
--- element (MZJ's allocation at Date2, 1 where none). The result is kept in MZ_tblRealCost and priced into the receipt lines.
+-- that the journal charged to it from Date1 to Date2 (not MZ93's and MZ94's carrying entries), plus its unfinished cost of the period
+-- before (MZ11) less that of this period, go to the products received into stock from it in the period, in proportion to quantity
+-- times the product's ratio of each element (MZJ's allocation at Date2, 1 where none). The result is kept in MZ_tblRealCost and priced
+-- into the receipt lines.
 
 CREATE TABLE MZ_tblRealCost (
     Date1     DATE          NOT NULL,
@@ -33,7 +34,7 @@ BEGIN
         SELECT d.JobID, IF(LEFT(d.AccountID, 3) = '621', d.Debit - d.Credit, 0) AS Amt1,
                IF(LEFT(d.AccountID, 3) = '622', d.Debit - d.Credit, 0) AS Amt2, IF(LEFT(d.AccountID, 3) = '627', d.Debit - d.Credit, 0) AS Amt7
           FROM GA_tblEntryDetail d JOIN GA_tblEntry e ON e.MRowID = d.MRowID
-         WHERE d.SessionID = '' AND d.JobID <> '' AND LEFT(d.AccountID, 3) IN ('621', '622', '627')
+         WHERE d.SessionID = '' AND d.JobID <> '' AND LEFT(d.AccountID, 3) IN ('621', '622', '627') AND e.SysID NOT IN ('SX', 'MZ94')
            AND e.DocumentDate BETWEEN Date1 AND Date2 AND e.iData IN (1, IFNULL(iData, 1)) AND (vBranch = '' OR e.BranchID = vBranch)
         UNION ALL
         SELECT f.JobID, IF(u.PeriodID = vPeriod0, 1, -1) * f.CostAmt1, IF(u.PeriodID = vPeriod0, 1, -1) * f.CostAmt2,

@@ -121,21 +121,25 @@ END //
 
 -- Unfinished by production order ("Tính dở dang theo LSX"): for each product of the branch's production orders (MM_tblOrderF) up to
 -- the period's end, what was ordered and not yet received into stock against the order by then (IM_tblEntryItem.MOMRowID), staged
--- under the SessionID as the lines' unfinished quantities.
+-- under the SessionID as the lines' unfinished quantities, with the cost centre that the order's stock lines name.
 CREATE PROCEDURE MZ_spUnfinishedF_Calc(IN SessionID VARCHAR(20), IN BranchID VARCHAR(10), IN PeriodID VARCHAR(10), IN OutputName VARCHAR(50))
 BEGIN
     DECLARE vDate2 DATE DEFAULT LAST_DAY(STR_TO_DATE(CONCAT(REPLACE(IFNULL(PeriodID, ''), '/', '-'), '-01'), '%Y-%m-%d'));
     DELETE f FROM MZ_tblUnfinishedF f WHERE f.SessionID = SessionID AND f.MRowID = '';
     DROP TEMPORARY TABLE IF EXISTS MZ_ttOrderIn;
     CREATE TEMPORARY TABLE MZ_ttOrderIn AS
-    SELECT i.MOMRowID, i.ItemID, i.ColorID, i.SizeID, SUM(i.QtyUM1) AS QtyIn
+    SELECT i.MOMRowID, i.ItemID, i.ColorID, i.SizeID, SUM(IF(i.IsInput = 1, i.QtyUM1, 0)) AS QtyIn, MAX(i.JobID) AS JobID
       FROM IM_tblEntryItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID
-     WHERE i.MOMRowID <> '' AND i.IsInput = 1 AND e.DocumentDate <= vDate2
+     WHERE i.MOMRowID <> '' AND e.DocumentDate <= vDate2
      GROUP BY i.MOMRowID, i.ItemID, i.ColorID, i.SizeID;
-    INSERT INTO MZ_tblUnfinishedF (SessionID, FItemID, FColorID, FSizeID, QtyUM1U)
-    SELECT SessionID, f.FItemID, f.FColorID, f.FSizeID, SUM(f.QtyUM1) - IFNULL(MAX(n.QtyIn), 0)
+    DROP TEMPORARY TABLE IF EXISTS MZ_ttOrderJob;
+    CREATE TEMPORARY TABLE MZ_ttOrderJob AS SELECT n.MOMRowID, MAX(n.JobID) AS JobID FROM MZ_ttOrderIn n GROUP BY n.MOMRowID;
+    INSERT INTO MZ_tblUnfinishedF (SessionID, FItemID, FColorID, FSizeID, JobID, QtyUM1U)
+    SELECT SessionID, f.FItemID, f.FColorID, f.FSizeID,
+           IFNULL(MAX(j.JobID), ''), SUM(f.QtyUM1) - IFNULL(MAX(n.QtyIn), 0)
       FROM MM_tblOrder o JOIN MM_tblOrderF f ON f.MRowID = o.MRowID
       LEFT JOIN MZ_ttOrderIn n ON n.MOMRowID = o.MRowID AND n.ItemID = f.FItemID AND n.ColorID = f.FColorID AND n.SizeID = f.FSizeID
+      LEFT JOIN MZ_ttOrderJob j ON j.MOMRowID = o.MRowID
      WHERE o.OrderDate <= vDate2 AND (IFNULL(BranchID, '') = '' OR o.BranchID = BranchID)
      GROUP BY o.MRowID, f.FItemID, f.FColorID, f.FSizeID
     HAVING SUM(f.QtyUM1) - IFNULL(MAX(n.QtyIn), 0) > 0;
