@@ -69,11 +69,11 @@ Public Class SSTests
         Assert.Equal(0, again.ListData.Rows.Count)
     End Sub
 
-    ' The scale screen as the stock voucher's F12 opens it: the weight that the scale stand-in (stubs/Scale) sends through
-    ' SerialPort1 is read, the item found by its code is weighed less its packing, and the net is saved on the voucher's
-    ' scale session with the quantities it converts to; packing heavier than the gross leaves nothing to save.
+    ' The scale screen as the stock issue's F12 opens it (IE, SB_Form "BS"): the weight that the scale stand-in (stubs/Scale)
+    ' sends through SerialPort1 is read, the item found by its code is weighed less its packing (packing heavier than the gross
+    ' leaves nothing to save), the net is saved on the scale session, and the issue takes it as a line of the item weighed.
     <Fact>
-    Public Sub WeightReadFromTheScaleIsSaved()
+    Public Sub WeightReadFromTheScaleReachesTheIssue()
         Exec("INSERT IGNORE INTO CL_tblStoreList (StoreID, StoreName1, BranchID, iStore) VALUES ('T9SSK', 'Kho cân thử', '" & JS_BranchID & "', 1)")
         Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1, UMID1, UMID2, UMID3, Factor1, Factor3, iDecUM2, iDecUM3) " &
              "VALUES ('T9SSW', 'Cuộn cân thử', 'KG', 'M', 'M', 2, 2, 2, 2)")
@@ -82,36 +82,110 @@ Public Class SSTests
         Dim exe = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(SSTests).Assembly.Location), "ScaleService.exe")
         Dim scale = Process.Start(New ProcessStartInfo("mono", """" & exe & """ """ & link & """ 25.5") With {
                                   .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardInput = True})
+        Dim screen As Form = Nothing
         Try
             scale.StandardOutput.ReadLine()
             Call New SS_clsSetup With {.UserID = JS_LoginID, .PortName = link}.DataSave()
             JS_dtStore = Nothing : Dim stores As New Welvotro.CL.CL_cmbStoreList   ' the stores again, with the one added
-            Dim f As New SS_frmScaleItem With {.SessionID = "T9SSW", .TransIV = "IE", .BranchID = JS_BranchID, .ObjectID1 = "",
-                                               .ObjectID2 = "", .MenuAllow = New JS_MenuAllow With {.MenuID = "IE"}}
-            Dim gross = Session.Find(Of JS_CalcEdit)(f, "nudKgGross")
-            Using Session.Answer(DialogResult.Yes)   ' a port that doesn't open is told in a message
-                f.Show()
-                Dim until = Now.AddSeconds(10)
-                Do While gross.Value = 0 AndAlso Now < until
-                    Application.DoEvents() : Threading.Thread.Sleep(50)
-                Loop
-            End Using
-            Assert.Equal(25.5D, gross.Value)
-            Session.Enter(f, "txtBarcode", "T9SSW")
-            KeyPress(Session.Find(Of Control)(f, "txtBarcode"), Keys.Enter)
-            Session.Enter(f, "cmbStoreID", "T9SSK")
-            Session.Enter(f, "nudKgPack1", 26D)   ' packing heavier than the gross: nothing to save
-            Session.Press(f, "btnCalc")
-            Assert.False(Session.Find(Of Button)(f, "btnSave").Enabled)
-            Session.Enter(f, "nudKgPack1", 0.5D)
-            Session.Press(f, "btnCalc")
-            Session.Press(f, "btnSave")
-            f.Close()
+            screen = Session.Open("IE")
+            Session.Press(screen, "btnAdd")
+            ' The scale screen is modal: a timer weighs on it as the user does, and closes it whatever happens.
+            Dim failure As Exception = Nothing, saveOff As Boolean, until As Date = Nothing
+            Dim timer As New Timer With {.Interval = 100}
+            AddHandler timer.Tick,
+                Sub()
+                    For Each m In Application.OpenForms.Cast(Of Form).Where(Function(o) o.Modal AndAlso Not TypeOf o Is SS_frmScaleItem).ToArray()
+                        m.DialogResult = DialogResult.Yes   ' a port that doesn't open is told in a message
+                    Next
+                    Dim f = Application.OpenForms.OfType(Of SS_frmScaleItem).FirstOrDefault()
+                    If f Is Nothing OrElse Not f.Visible Then Exit Sub
+                    If until = Nothing Then until = Now.AddSeconds(20)   ' the weight must come within 20 s of the screen's showing
+                    Try
+                        If Session.Find(Of JS_CalcEdit)(f, "nudKgGross").Value = 0 Then
+                            If Now > until Then failure = New TimeoutException("no weight from the scale") : f.DialogResult = DialogResult.Cancel
+                            Exit Sub
+                        End If
+                        timer.Stop()
+                        Session.Enter(f, "txtBarcode", "T9SSW")
+                        KeyPress(Session.Find(Of Control)(f, "txtBarcode"), Keys.Enter)
+                        Session.Enter(f, "cmbStoreID", "T9SSK")
+                        Session.Enter(f, "nudKgPack1", 26D)   ' packing heavier than the gross: nothing to save
+                        Session.Press(f, "btnCalc")
+                        saveOff = Not Session.Find(Of Button)(f, "btnSave").Enabled
+                        Session.Enter(f, "nudKgPack1", 0.5D)
+                        Session.Press(f, "btnCalc")
+                        Session.Press(f, "btnSave")
+                    Catch ex As Exception
+                        failure = ex
+                    End Try
+                    If f.Visible Then f.DialogResult = DialogResult.Cancel
+                End Sub
+            timer.Start()
+            KeyPress(screen, Keys.F12)
+            timer.Dispose()
+            If failure IsNot Nothing Then Throw failure
+            Assert.True(saveOff)
             Dim saved = Table("SELECT KgNet, KgPack1, QtyUM1, QtyUM2, QtyUM3 FROM SS_tmpItemScale WHERE StoreID = 'T9SSK'")
             Assert.Equal(1, saved.Rows.Count)
             Assert.Equal({25D, 0.5D, 25D, 50D, 50D}, saved.Rows(0).ItemArray.Select(Function(v) CDec(v)).ToArray())
+            Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
+            Dim weighed = Enumerable.Range(0, lines.RowCount).Where(Function(r) "T9SSW".Equals(lines.GetRowCellValue(r, "ItemID"))).ToList()
+            Assert.Single(weighed)
+            Assert.Equal({25D, 50D, "T9SSK"}, {CDec(lines.GetRowCellValue(weighed(0), "QtyUM1")), CDec(lines.GetRowCellValue(weighed(0), "QtyUM2")),
+                                              CObj(lines.GetRowCellValue(weighed(0), "StoreID"))})
         Finally
             scale.Kill()
+            If screen IsNot Nothing Then screen.Close()
+        End Try
+    End Sub
+
+    ' The packing list as YP's packing report opens it on a pallet's label (MenuAllow.EntryID): packages scanned onto the pallet
+    ' take the next numbers, a label on another pallet is refused, a pallet weight more than 5% off the packages' is not saved,
+    ' and the container saved comes back when the list is opened again (a pallet found opens ready to save).
+    <Fact>
+    Public Sub PackagesArePackedOntoAPallet()
+        Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1, UMID1, UMID2, Factor1) VALUES ('" & Item & "', 'Cuộn thử', 'KG', 'M', 2)")
+        Exec("INSERT IGNORE INTO SS_tblContList (ContNo) VALUES ('T9SSC')")
+        Dim ids As New List(Of String)
+        For Each kg In {40D, 20D, 20D, 20D}
+            Dim label As New SS_clsIdentityList With {.TransIV = "IST", .BranchID = JS_BranchID, .ItemID = Item, .KgNet = kg, .QtyUM1 = kg,
+                                                     .QtyUM2 = kg * 2, .WorkDate = Today, .SessionID = "T9SSP"}
+            Assert.True(label.Add(""))
+            ids.Add(label.IdentityID)
+        Next
+        Exec("UPDATE SS_tblIdentityList SET ParentID = 'T9SSOTHER' WHERE IdentityID = '" & ids(3) & "'")   ' on another pallet
+        Dim open = Function()
+                       Dim f As New SS_frmPackingList With {.MenuAllow = New JS_MenuAllow With {.MenuID = "YP72", .IsRun = True, .IsAdd = True, .IsEdit = True, .IsDel = True}}
+                       f.MenuAllow.EntryID = ids(0)
+                       f.Show() : Application.DoEvents()
+                       Return f
+                   End Function
+        Dim screen = open()
+        Try
+            Using Session.Answer(DialogResult.Yes)   ' the refusal of the label on another pallet
+                For Each pack In {ids(1), ids(2), ids(3)}
+                    Session.Enter(screen, "txtPackID", pack)
+                    KeyPress(Session.Find(Of Control)(screen, "txtPackID"), Keys.Enter)
+                Next
+            End Using
+            Dim packs = Session.Find(Of GridView)(screen, "dgvList")
+            Assert.Equal({ids(1) & ":1", ids(2) & ":2"}, Enumerable.Range(0, packs.RowCount).Select(Function(r) packs.GetRowCellValue(r, "IdentityID") & ":" & packs.GetRowCellValue(r, "PackNo")))
+            Session.Enter(screen, "slkContNo", "T9SSC")
+            Session.Enter(screen, "nudKgNet", 43D)   ' packages 40 kg: 43 is more than 5% off
+            Session.Press(screen, "btnSave")
+            Assert.Equal("", CStr(Table("SELECT ContNo FROM SS_tblIdentityList WHERE IdentityID = '" & ids(0) & "'").Rows(0)(0)))
+            Session.Enter(screen, "nudKgNet", 41D)
+            Session.Press(screen, "btnSave")
+        Finally
+            screen.Close()
+        End Try
+        screen = open()
+        Try
+            Assert.Equal("T9SSC", Session.Find(Of Control)(screen, "slkContNo").Text)
+            Assert.Equal(2, Session.Find(Of GridView)(screen, "dgvList").RowCount)
+            Assert.Equal(2, CInt(Table("SELECT COUNT(*) FROM SS_tblIdentityList WHERE ParentID = '" & ids(0) & "' AND ContNo = 'T9SSC'").Rows(0)(0)))
+        Finally
+            screen.Close()
         End Try
     End Sub
 

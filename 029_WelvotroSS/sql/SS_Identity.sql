@@ -216,7 +216,8 @@ END //
 -- The pallet label IdentityID with its container (SS_frmPackingList).
 CREATE PROCEDURE SS_spPackingList_Info(IN IdentityID VARCHAR(20))
 BEGIN
-    SELECT v.IdentityID, v.ContNo, v.ViewI3ID, v.SORowID, v.PalletKg, v.ItemID, v.ItemName1, v.StoreID, v.LocalID
+    SELECT v.IdentityID, v.ContNo, v.ViewI3ID, v.SORowID, v.PalletKg, v.ItemID, v.ItemName1, v.StoreID, v.LocalID, v.PackNo, v.KgNet,
+           IFNULL((SELECT e.DocumentID FROM GA_tblEntry e WHERE e.MRowID = v.SORowID), v.SORowID) AS EntrySO
       FROM SS_vwIdentityList v WHERE v.IdentityID = IdentityID;
 END //
 

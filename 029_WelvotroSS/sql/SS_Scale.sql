@@ -81,7 +81,7 @@ END //
 CREATE PROCEDURE SS_spItemScale_Get(IN TransIV VARCHAR(10), IN ObjectID1 VARCHAR(50), IN ObjectID2 VARCHAR(50), IN EntryID VARCHAR(20),
     IN Barcode VARCHAR(50))
 BEGIN
-    SELECT '' AS BranchID, IFNULL(TransIV, '') AS TransID, IFNULL(EntryID, '') AS RdRowID, '' AS ViewI3ID,
+    SELECT '' AS BranchID, IFNULL(TransIV, '') AS TransID, IFNULL(EntryID, '') AS RdRowID, CONCAT(i.ItemID, '||') AS ViewI3ID,
            IFNULL((SELECT MIN(s.StoreID) FROM CL_tblStoreList s), '') AS StoreID,
            i.ItemID, i.ItemName1, i.UMID1, i.UMID2, i.UMID3, i.IsAbc, i.iDecUM1, i.iDecUM2, i.iDecUM3, i.Factor1, i.Factor3,
            0 AS Factor2M, 0 AS Factor3M, CAST(0 AS DECIMAL(18,4)) AS QtyUM1, CAST(0 AS DECIMAL(18,4)) AS QtyUM2, CAST(0 AS DECIMAL(18,4)) AS QtyUM3
@@ -101,11 +101,11 @@ BEGIN
             IFNULL(QtyUM2, 0), IFNULL(QtyUM3, 0), IFNULL(IsPaused, 0), IFNULL(CreatorID, ''));
 END //
 
--- The weighings of a session, newest first.
+-- The weighings of a session, newest first; the item is the first part of ViewI3ID (item|color|size).
 CREATE PROCEDURE SS_spItemScale_Tmp(IN SessionID VARCHAR(50))
 BEGIN
-    SELECT t.*, t.KgNet + t.KgPack1 + t.KgPack2 AS KgGross
-      FROM SS_tmpItemScale t WHERE t.SessionID = IFNULL(SessionID, '') ORDER BY t.RowNo DESC;
+    SELECT t.*, t.KgNet + t.KgPack1 + t.KgPack2 AS KgGross, SUBSTRING_INDEX(t.ViewI3ID, '|', 1) AS ItemID, IFNULL(i.ItemName1, '') AS ItemName1
+      FROM SS_tmpItemScale t LEFT JOIN CL_tblItemList i ON i.ItemID = SUBSTRING_INDEX(t.ViewI3ID, '|', 1) WHERE t.SessionID = IFNULL(SessionID, '') ORDER BY t.RowNo DESC;
 END //
 
 -- A roll weighed on its weaving line: saved again it replaces the row.
