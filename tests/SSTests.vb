@@ -89,8 +89,9 @@ Public Class SSTests
             JS_dtStore = Nothing : Dim stores As New Welvotro.CL.CL_cmbStoreList   ' the stores again, with the one added
             screen = Session.Open("IE")
             Session.Press(screen, "btnAdd")
-            ' The scale screen is modal: a timer weighs on it as the user does, and closes it whatever happens.
-            Dim failure As Exception = Nothing, saveOff As Boolean, until As Date = Nothing
+            ' The scale screen is modal: a timer weighs on it once as the user does, closes it whatever happens, and answers
+            ' any other modal window until F12 is done.
+            Dim failure As Exception = Nothing, saveOff As Boolean, until As Date = Nothing, weighed As Boolean
             Dim timer As New Timer With {.Interval = 100}
             AddHandler timer.Tick,
                 Sub()
@@ -98,14 +99,14 @@ Public Class SSTests
                         m.DialogResult = DialogResult.Yes   ' a port that doesn't open is told in a message
                     Next
                     Dim f = Application.OpenForms.OfType(Of SS_frmScaleItem).FirstOrDefault()
-                    If f Is Nothing OrElse Not f.Visible Then Exit Sub
+                    If f Is Nothing OrElse Not f.Visible OrElse weighed Then Exit Sub
                     If until = Nothing Then until = Now.AddSeconds(20)   ' the weight must come within 20 s of the screen's showing
                     Try
                         If Session.Find(Of JS_CalcEdit)(f, "nudKgGross").Value = 0 Then
                             If Now > until Then failure = New TimeoutException("no weight from the scale") : f.DialogResult = DialogResult.Cancel
                             Exit Sub
                         End If
-                        timer.Stop()
+                        weighed = True
                         Session.Enter(f, "txtBarcode", "T9SSW")
                         KeyPress(Session.Find(Of Control)(f, "txtBarcode"), Keys.Enter)
                         Session.Enter(f, "cmbStoreID", "T9SSK")
@@ -129,10 +130,10 @@ Public Class SSTests
             Assert.Equal(1, saved.Rows.Count)
             Assert.Equal({25D, 0.5D, 25D, 50D, 50D}, saved.Rows(0).ItemArray.Select(Function(v) CDec(v)).ToArray())
             Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
-            Dim weighed = Enumerable.Range(0, lines.RowCount).Where(Function(r) "T9SSW".Equals(lines.GetRowCellValue(r, "ItemID"))).ToList()
-            Assert.Single(weighed)
-            Assert.Equal({25D, 50D, "T9SSK"}, {CDec(lines.GetRowCellValue(weighed(0), "QtyUM1")), CDec(lines.GetRowCellValue(weighed(0), "QtyUM2")),
-                                              CObj(lines.GetRowCellValue(weighed(0), "StoreID"))})
+            Dim line = Enumerable.Range(0, lines.RowCount).Where(Function(r) "T9SSW".Equals(lines.GetRowCellValue(r, "ItemID"))).ToList()
+            Assert.Single(line)
+            Assert.Equal({25D, 50D, "T9SSK"}, {CDec(lines.GetRowCellValue(line(0), "QtyUM1")), CDec(lines.GetRowCellValue(line(0), "QtyUM2")),
+                                              CObj(lines.GetRowCellValue(line(0), "StoreID"))})
         Finally
             scale.Kill()
             If screen IsNot Nothing Then screen.Close()
