@@ -304,4 +304,24 @@ Public Class SMTests
         Dim picked = Proc("SM_spDeliveryItem_GSO", "SessionID", "T7S10", "TransID", "SI", "IsLoad", False)
         Assert.Equal({"T7SO-1 4 400"}, picked.Rows.Cast(Of DataRow).Select(Function(r) r("SOID") & " " & CDec(r("QtyUM")).ToString("0") & " " & CDec(r("OrglAmt")).ToString("0")).ToArray())
     End Sub
+    ' The re-pricing screen loads the customer's order lines of the period with the policy's price, and applying it writes the new
+    ' price and amounts into the order.
+    <Fact>
+    Public Sub PriceReset_WritesThePolicysPriceIntoTheOrdersLines()
+        Clear()
+        Exec("DELETE FROM SM_tblOrderItem WHERE RowID = 'T7SZL'")
+        Exec("DELETE FROM SM_tblOrder WHERE MRowID = 'T7SZ'")
+        Exec("INSERT INTO SM_tblOrder (MRowID, OrderID, OrderDate, ObjectID, BranchID) VALUES ('T7SZ', 'T7SZ-1', CURDATE(), '" & Customer & "', '" & JS_BranchID & "')")
+        Exec("INSERT INTO SM_tblOrderItem (RowID, MRowID, ItemID, UMID, QtyUM, UnitUM, OrglAmt, BaseAmt, OrglAmtBefVat, BaseAmtBefVat) VALUES ('T7SZL', 'T7SZ', '" & Item & "', 'CAI', 3, 100, 300, 300, 300, 300)")
+        Exec("INSERT INTO SM_tblPriceMatrix (MRowID, MatrixID, OrglID, Date1, Date2, Memo1, iApp) VALUES ('T7PM3', 'T7M-4', 'VND', CURDATE(), CURDATE(), 'T7 giá mới', 3)")
+        Exec("INSERT INTO SM_tblPriceMatrixItem (MRowID, ItemID, UMID, QtyUM, UnitUM) VALUES ('T7PM3', '" & Item & "', 'CAI', 0, 80)")
+        Dim screen = Session.Open("SMZ1")
+        Session.Enter(screen, "cmbTransID", "SO")
+        Session.Enter(screen, "cmbPeriodID", Today.ToString("yyyy/MM"))
+        Session.Enter(screen, "txtObjectID", Customer)
+        Session.Press(screen, "btnAdd")
+        Session.Press(screen, "btnEdit")
+        Session.Press(screen, "btnSave")
+        Assert.Equal({"80 240 240"}, Rows("SELECT CONCAT(ROUND(d.UnitUM), ' ', ROUND(d.OrglAmt), ' ', ROUND(d.BaseAmtBefVat)) FROM SM_tblOrderItem d WHERE d.RowID = 'T7SZL'"))
+    End Sub
 End Class

@@ -1,0 +1,41 @@
+-- The requisition lines a note (IS, SM_frmDeliveryGIS) or a return (IR) may take, with what is left of each in the base unit (its
+-- quantity less the notes' lines that carry it), priced as on the order line it came from: IsLoad 0, every line of the
+-- requisitions picked under SessionID; IsLoad 1, the lines ticked under SessionID.
+
+DELIMITER //
+
+CREATE PROCEDURE SM_spDeliveryItem_GRS(IN SessionID VARCHAR(20), IN TransID VARCHAR(10), IN IsLoad BOOLEAN)
+BEGIN
+    SELECT LEFT(REPLACE(UUID(), '-', ''), 20) AS RowID, '' AS MRowID, i.SOMRowID, i.SODRowID, IFNULL(s.OrderID, '') AS SOID,
+           e.DocumentID AS RSID, e.DocumentDate AS RSDate, i.RowID AS IRSRowID, '' AS SIMRowID, i.ItemID, IFNULL(c.ItemName1, '') AS ItemName1,
+           IFNULL(c.ItemName1, '') AS CellHint, IFNULL(c.iItem, 0) AS iItem, i.ColorID, i.SizeID, i.AbcID, i.LotID,
+           IFNULL(c.UMID1, '') AS UMID, IFNULL(c.UMID1, '') AS UMID1, IFNULL(c.UMID2, '') AS UMID2, IFNULL(c.UMID3, '') AS UMID3,
+           IFNULL(c.Factor, 1) AS Factor, IFNULL(c.Factor1, 1) AS Factor1, IFNULL(c.Factor3, 1) AS Factor3, q.QtyLeft AS QtyUM,
+           q.QtyLeft AS QtyUM1, 0 AS QtyUM2, 0 AS QtyUM3, q.Unit AS UnitUM, ROUND(q.Unit * q.QtyLeft, 2) AS OrglAmt,
+           ROUND(q.Unit * q.QtyLeft * IFNULL(s.OrglRate, 1), 0) AS BaseAmt, 0 AS PercentDis, 0 AS OrglAmtDis, 0 AS BaseAmtDis,
+           ROUND(q.Unit * q.QtyLeft, 2) AS OrglAmtBefVat, ROUND(q.Unit * q.QtyLeft * IFNULL(s.OrglRate, 1), 0) AS BaseAmtBefVat,
+           IFNULL(o.VatID, '') AS VatID, 0 AS OrglAmtVat, 0 AS BaseAmtVat, IF(i.StoreID = '', IFNULL(c.StoreID, ''), i.StoreID) AS StoreID,
+           i.LocalID, IFNULL(c.IvmAcctID, '') AS IvmAcctID, IFNULL(c.OffAcctID, '') AS OffAcctID, IFNULL(c.SaleAcctID, '') AS SaleAcctID,
+           i.Remark1, i.Remark2, 0 AS iRow
+      FROM IM_tblRequireItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID LEFT JOIN CL_tblItemList c ON c.ItemID = i.ItemID
+      LEFT JOIN SM_tblOrderItem o ON o.RowID = i.SODRowID LEFT JOIN SM_tblOrder s ON s.MRowID = i.SOMRowID
+      JOIN (SELECT x.RowID, IFNULL((SELECT IF(y.QtyUM1 = 0, y.UnitUM, y.OrglAmt / y.QtyUM1) FROM SM_tblOrderItem y WHERE y.RowID = x.SODRowID), 0) AS Unit,
+                   x.QtyUM1 - IFNULL((SELECT SUM(d.QtyUM1) FROM SM_tblDeliverySub b JOIN SM_tblDeliveryItem d ON d.RowID = b.RowID
+                                      WHERE b.IRSRowID = x.RowID), 0) AS QtyLeft FROM IM_tblRequireItem x) q ON q.RowID = i.RowID
+     WHERE e.TransID = TransID AND IF(IFNULL(IsLoad, 0),
+              EXISTS (SELECT 1 FROM CZ_tblItemList t WHERE t.SessionID = SessionID AND t.mRowID = i.MRowID AND t.dRowID = i.RowID),
+              EXISTS (SELECT 1 FROM CZ_tblSelectedList l WHERE l.SessionID = SessionID AND l.MRowID = i.MRowID) AND q.QtyLeft > 0)
+     ORDER BY e.DocumentDate, e.DocumentID, i.iRow;
+END //
+
+CREATE PROCEDURE SM_spDeliveryItem_GIS(IN SessionID VARCHAR(20), IN IsLoad BOOLEAN)
+BEGIN
+    CALL SM_spDeliveryItem_GRS(SessionID, 'IS', IsLoad);
+END //
+
+CREATE PROCEDURE SM_spDeliveryItem_GIR(IN SessionID VARCHAR(20), IN IsLoad BOOLEAN)
+BEGIN
+    CALL SM_spDeliveryItem_GRS(SessionID, 'IR', IsLoad);
+END //
+
+DELIMITER ;
