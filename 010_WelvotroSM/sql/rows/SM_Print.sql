@@ -1,0 +1,223 @@
+-- Start-up rows: the templates of SM's prints (FR_tblFastReport by ReportID) over SM_prtDelivery's and SM_prtOrder's tables (SM_Print.sql).
+INSERT INTO FR_tblFastReport (MRowID, ReportID, ReportName1, ReportName2, ReportTitle1, ReportTitle2, FolderName, FileName, FileSource, iRow) VALUES
+('FRSMSI101', 'SI1', N'Phiếu bán hàng', 'Sales note', N'PHIẾU BÁN HÀNG', 'SALES NOTE', 'SM', 'SM_prtDelivery.frx', N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="SM_prtDelivery">
+  <Dictionary>
+    <TableDataSource Name="DT1" ReferenceName="Data.DT1" DataType="System.Int32" Enabled="true"/>
+  </Dictionary>
+  <ReportPage Name="Page1">
+    <ReportTitleBand Name="ReportTitle1" Width="718.2" Height="28.35">
+      <TextObject Name="txtTitle" Width="718.2" Height="28.35" Text="PHIẾU BÁN HÀNG" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/>
+    </ReportTitleBand>
+    <ColumnHeaderBand Name="ColumnHeader1" Top="32.35" Width="718.2" Height="18.9">
+      <TextObject Name="txtHead1" Left="0.0" Width="89.8" Height="18.9" Text="Số CT" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead2" Left="89.8" Width="89.8" Height="18.9" Text="Ngày" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead3" Left="179.6" Width="89.8" Height="18.9" Text="Khách hàng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead4" Left="269.3" Width="89.8" Height="18.9" Text="Mặt hàng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead5" Left="359.1" Width="89.8" Height="18.9" Text="Đvt" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead6" Left="448.9" Width="89.8" Height="18.9" Text="Số lượng" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead7" Left="538.7" Width="89.8" Height="18.9" Text="Đơn giá" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead8" Left="628.4" Width="89.8" Height="18.9" Text="Thành tiền" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+    </ColumnHeaderBand>
+    <DataBand Name="Data1" Top="55.25" Width="718.2" Height="18.9" DataSource="DT1">
+      <TextObject Name="txtData1" Left="0.0" Width="89.8" Height="18.9" Text="[DT1.DocumentID]"/>
+      <TextObject Name="txtData2" Left="89.8" Width="89.8" Height="18.9" Text="[DT1.DocumentDate]"/>
+      <TextObject Name="txtData3" Left="179.6" Width="89.8" Height="18.9" Text="[DT1.ObjectName1]"/>
+      <TextObject Name="txtData4" Left="269.3" Width="89.8" Height="18.9" Text="[DT1.ItemName1]"/>
+      <TextObject Name="txtData5" Left="359.1" Width="89.8" Height="18.9" Text="[DT1.UMID]"/>
+      <TextObject Name="txtData6" Left="448.9" Width="89.8" Height="18.9" Text="[DT1.QtyUM]" HorzAlign="Right"/>
+      <TextObject Name="txtData7" Left="538.7" Width="89.8" Height="18.9" Text="[DT1.UnitUM]" HorzAlign="Right"/>
+      <TextObject Name="txtData8" Left="628.4" Width="89.8" Height="18.9" Text="[DT1.BaseAmtAftVat]" HorzAlign="Right"/>
+    </DataBand>
+  </ReportPage>
+</Report>', 1),
+('FRSMSI201', 'SI2', N'Phiếu xuất kho', 'Stock issue', N'PHIẾU XUẤT KHO', 'STOCK ISSUE', 'SM', 'SM_prtDelivery2.frx', N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="SM_prtDelivery2">
+  <Dictionary>
+    <TableDataSource Name="DT1" ReferenceName="Data.DT1" DataType="System.Int32" Enabled="true"/>
+  </Dictionary>
+  <ReportPage Name="Page1">
+    <ReportTitleBand Name="ReportTitle1" Width="718.2" Height="28.35">
+      <TextObject Name="txtTitle" Width="718.2" Height="28.35" Text="PHIẾU XUẤT KHO" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/>
+    </ReportTitleBand>
+    <ColumnHeaderBand Name="ColumnHeader1" Top="32.35" Width="718.2" Height="18.9">
+      <TextObject Name="txtHead1" Left="0.0" Width="102.6" Height="18.9" Text="Số CT" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead2" Left="102.6" Width="102.6" Height="18.9" Text="Ngày" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead3" Left="205.2" Width="102.6" Height="18.9" Text="Kho" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead4" Left="307.8" Width="102.6" Height="18.9" Text="Mã hàng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead5" Left="410.4" Width="102.6" Height="18.9" Text="Mặt hàng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead6" Left="513.0" Width="102.6" Height="18.9" Text="Đvt" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead7" Left="615.6" Width="102.6" Height="18.9" Text="Số lượng" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+    </ColumnHeaderBand>
+    <DataBand Name="Data1" Top="55.25" Width="718.2" Height="18.9" DataSource="DT1">
+      <TextObject Name="txtData1" Left="0.0" Width="102.6" Height="18.9" Text="[DT1.DocumentID]"/>
+      <TextObject Name="txtData2" Left="102.6" Width="102.6" Height="18.9" Text="[DT1.DocumentDate]"/>
+      <TextObject Name="txtData3" Left="205.2" Width="102.6" Height="18.9" Text="[DT1.StoreID]"/>
+      <TextObject Name="txtData4" Left="307.8" Width="102.6" Height="18.9" Text="[DT1.ItemID]"/>
+      <TextObject Name="txtData5" Left="410.4" Width="102.6" Height="18.9" Text="[DT1.ItemName1]"/>
+      <TextObject Name="txtData6" Left="513.0" Width="102.6" Height="18.9" Text="[DT1.UMID]"/>
+      <TextObject Name="txtData7" Left="615.6" Width="102.6" Height="18.9" Text="[DT1.QtyUM]" HorzAlign="Right"/>
+    </DataBand>
+  </ReportPage>
+</Report>', 1),
+('FRSMST101', 'ST1', N'Phiếu trả hàng', 'Sales return', N'PHIẾU TRẢ HÀNG', 'SALES RETURN', 'SM', 'SM_prtReturn.frx', N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="SM_prtReturn">
+  <Dictionary>
+    <TableDataSource Name="DT1" ReferenceName="Data.DT1" DataType="System.Int32" Enabled="true"/>
+  </Dictionary>
+  <ReportPage Name="Page1">
+    <ReportTitleBand Name="ReportTitle1" Width="718.2" Height="28.35">
+      <TextObject Name="txtTitle" Width="718.2" Height="28.35" Text="PHIẾU TRẢ HÀNG" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/>
+    </ReportTitleBand>
+    <ColumnHeaderBand Name="ColumnHeader1" Top="32.35" Width="718.2" Height="18.9">
+      <TextObject Name="txtHead1" Left="0.0" Width="89.8" Height="18.9" Text="Số CT" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead2" Left="89.8" Width="89.8" Height="18.9" Text="Ngày" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead3" Left="179.6" Width="89.8" Height="18.9" Text="Khách hàng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead4" Left="269.3" Width="89.8" Height="18.9" Text="Mặt hàng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead5" Left="359.1" Width="89.8" Height="18.9" Text="Đvt" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead6" Left="448.9" Width="89.8" Height="18.9" Text="Số lượng" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead7" Left="538.7" Width="89.8" Height="18.9" Text="Đơn giá" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead8" Left="628.4" Width="89.8" Height="18.9" Text="Thành tiền" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+    </ColumnHeaderBand>
+    <DataBand Name="Data1" Top="55.25" Width="718.2" Height="18.9" DataSource="DT1">
+      <TextObject Name="txtData1" Left="0.0" Width="89.8" Height="18.9" Text="[DT1.DocumentID]"/>
+      <TextObject Name="txtData2" Left="89.8" Width="89.8" Height="18.9" Text="[DT1.DocumentDate]"/>
+      <TextObject Name="txtData3" Left="179.6" Width="89.8" Height="18.9" Text="[DT1.ObjectName1]"/>
+      <TextObject Name="txtData4" Left="269.3" Width="89.8" Height="18.9" Text="[DT1.ItemName1]"/>
+      <TextObject Name="txtData5" Left="359.1" Width="89.8" Height="18.9" Text="[DT1.UMID]"/>
+      <TextObject Name="txtData6" Left="448.9" Width="89.8" Height="18.9" Text="[DT1.QtyUM]" HorzAlign="Right"/>
+      <TextObject Name="txtData7" Left="538.7" Width="89.8" Height="18.9" Text="[DT1.UnitUM]" HorzAlign="Right"/>
+      <TextObject Name="txtData8" Left="628.4" Width="89.8" Height="18.9" Text="[DT1.BaseAmtAftVat]" HorzAlign="Right"/>
+    </DataBand>
+  </ReportPage>
+</Report>', 1),
+('FRSMST201', 'ST2', N'Phiếu nhập kho', 'Stock receipt', N'PHIẾU NHẬP KHO', 'STOCK RECEIPT', 'SM', 'SM_prtReturn2.frx', N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="SM_prtReturn2">
+  <Dictionary>
+    <TableDataSource Name="DT1" ReferenceName="Data.DT1" DataType="System.Int32" Enabled="true"/>
+  </Dictionary>
+  <ReportPage Name="Page1">
+    <ReportTitleBand Name="ReportTitle1" Width="718.2" Height="28.35">
+      <TextObject Name="txtTitle" Width="718.2" Height="28.35" Text="PHIẾU NHẬP KHO" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/>
+    </ReportTitleBand>
+    <ColumnHeaderBand Name="ColumnHeader1" Top="32.35" Width="718.2" Height="18.9">
+      <TextObject Name="txtHead1" Left="0.0" Width="102.6" Height="18.9" Text="Số CT" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead2" Left="102.6" Width="102.6" Height="18.9" Text="Ngày" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead3" Left="205.2" Width="102.6" Height="18.9" Text="Kho" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead4" Left="307.8" Width="102.6" Height="18.9" Text="Mã hàng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead5" Left="410.4" Width="102.6" Height="18.9" Text="Mặt hàng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead6" Left="513.0" Width="102.6" Height="18.9" Text="Đvt" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead7" Left="615.6" Width="102.6" Height="18.9" Text="Số lượng" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+    </ColumnHeaderBand>
+    <DataBand Name="Data1" Top="55.25" Width="718.2" Height="18.9" DataSource="DT1">
+      <TextObject Name="txtData1" Left="0.0" Width="102.6" Height="18.9" Text="[DT1.DocumentID]"/>
+      <TextObject Name="txtData2" Left="102.6" Width="102.6" Height="18.9" Text="[DT1.DocumentDate]"/>
+      <TextObject Name="txtData3" Left="205.2" Width="102.6" Height="18.9" Text="[DT1.StoreID]"/>
+      <TextObject Name="txtData4" Left="307.8" Width="102.6" Height="18.9" Text="[DT1.ItemID]"/>
+      <TextObject Name="txtData5" Left="410.4" Width="102.6" Height="18.9" Text="[DT1.ItemName1]"/>
+      <TextObject Name="txtData6" Left="513.0" Width="102.6" Height="18.9" Text="[DT1.UMID]"/>
+      <TextObject Name="txtData7" Left="615.6" Width="102.6" Height="18.9" Text="[DT1.QtyUM]" HorzAlign="Right"/>
+    </DataBand>
+  </ReportPage>
+</Report>', 1),
+('FRSMSO101', 'SO1', N'Đơn hàng', 'Sales order', N'ĐƠN HÀNG', 'SALES ORDER', 'SM', 'SM_prtOrder.frx', N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="SM_prtOrder">
+  <Dictionary>
+    <TableDataSource Name="DT1" ReferenceName="Data.DT1" DataType="System.Int32" Enabled="true"/>
+  </Dictionary>
+  <ReportPage Name="Page1">
+    <ReportTitleBand Name="ReportTitle1" Width="718.2" Height="28.35">
+      <TextObject Name="txtTitle" Width="718.2" Height="28.35" Text="ĐƠN HÀNG" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/>
+    </ReportTitleBand>
+    <ColumnHeaderBand Name="ColumnHeader1" Top="32.35" Width="718.2" Height="18.9">
+      <TextObject Name="txtHead1" Left="0.0" Width="89.8" Height="18.9" Text="Số đơn hàng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead2" Left="89.8" Width="89.8" Height="18.9" Text="Ngày" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead3" Left="179.6" Width="89.8" Height="18.9" Text="Khách hàng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead4" Left="269.3" Width="89.8" Height="18.9" Text="Mặt hàng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead5" Left="359.1" Width="89.8" Height="18.9" Text="Đvt" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead6" Left="448.9" Width="89.8" Height="18.9" Text="Số lượng" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead7" Left="538.7" Width="89.8" Height="18.9" Text="Đơn giá" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead8" Left="628.4" Width="89.8" Height="18.9" Text="Thành tiền" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+    </ColumnHeaderBand>
+    <DataBand Name="Data1" Top="55.25" Width="718.2" Height="18.9" DataSource="DT1">
+      <TextObject Name="txtData1" Left="0.0" Width="89.8" Height="18.9" Text="[DT1.OrderID]"/>
+      <TextObject Name="txtData2" Left="89.8" Width="89.8" Height="18.9" Text="[DT1.OrderDate]"/>
+      <TextObject Name="txtData3" Left="179.6" Width="89.8" Height="18.9" Text="[DT1.ObjectName1]"/>
+      <TextObject Name="txtData4" Left="269.3" Width="89.8" Height="18.9" Text="[DT1.ItemName1]"/>
+      <TextObject Name="txtData5" Left="359.1" Width="89.8" Height="18.9" Text="[DT1.UMID]"/>
+      <TextObject Name="txtData6" Left="448.9" Width="89.8" Height="18.9" Text="[DT1.QtyUM]" HorzAlign="Right"/>
+      <TextObject Name="txtData7" Left="538.7" Width="89.8" Height="18.9" Text="[DT1.UnitUM]" HorzAlign="Right"/>
+      <TextObject Name="txtData8" Left="628.4" Width="89.8" Height="18.9" Text="[DT1.OrglAmtAftVat]" HorzAlign="Right"/>
+    </DataBand>
+  </ReportPage>
+</Report>', 1),
+('FRSMSO201', 'SO2', N'Hợp đồng bán hàng', 'Sales contract', N'HỢP ĐỒNG BÁN HÀNG', 'SALES CONTRACT', 'SM', 'SM_prtOrder2.frx', N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="SM_prtOrder2">
+  <Dictionary>
+    <TableDataSource Name="DT1" ReferenceName="Data.DT1" DataType="System.Int32" Enabled="true"/>
+  </Dictionary>
+  <ReportPage Name="Page1">
+    <ReportTitleBand Name="ReportTitle1" Width="718.2" Height="28.35">
+      <TextObject Name="txtTitle" Width="718.2" Height="28.35" Text="HỢP ĐỒNG BÁN HÀNG" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/>
+    </ReportTitleBand>
+    <ColumnHeaderBand Name="ColumnHeader1" Top="32.35" Width="718.2" Height="18.9">
+      <TextObject Name="txtHead1" Left="0.0" Width="89.8" Height="18.9" Text="Số đơn hàng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead2" Left="89.8" Width="89.8" Height="18.9" Text="Ngày" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead3" Left="179.6" Width="89.8" Height="18.9" Text="Khách hàng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead4" Left="269.3" Width="89.8" Height="18.9" Text="Mặt hàng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead5" Left="359.1" Width="89.8" Height="18.9" Text="Đvt" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead6" Left="448.9" Width="89.8" Height="18.9" Text="Số lượng" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead7" Left="538.7" Width="89.8" Height="18.9" Text="Đơn giá" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead8" Left="628.4" Width="89.8" Height="18.9" Text="Thành tiền" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+    </ColumnHeaderBand>
+    <DataBand Name="Data1" Top="55.25" Width="718.2" Height="18.9" DataSource="DT1">
+      <TextObject Name="txtData1" Left="0.0" Width="89.8" Height="18.9" Text="[DT1.OrderID]"/>
+      <TextObject Name="txtData2" Left="89.8" Width="89.8" Height="18.9" Text="[DT1.OrderDate]"/>
+      <TextObject Name="txtData3" Left="179.6" Width="89.8" Height="18.9" Text="[DT1.ObjectName1]"/>
+      <TextObject Name="txtData4" Left="269.3" Width="89.8" Height="18.9" Text="[DT1.ItemName1]"/>
+      <TextObject Name="txtData5" Left="359.1" Width="89.8" Height="18.9" Text="[DT1.UMID]"/>
+      <TextObject Name="txtData6" Left="448.9" Width="89.8" Height="18.9" Text="[DT1.QtyUM]" HorzAlign="Right"/>
+      <TextObject Name="txtData7" Left="538.7" Width="89.8" Height="18.9" Text="[DT1.UnitUM]" HorzAlign="Right"/>
+      <TextObject Name="txtData8" Left="628.4" Width="89.8" Height="18.9" Text="[DT1.OrglAmtAftVat]" HorzAlign="Right"/>
+    </DataBand>
+  </ReportPage>
+</Report>', 1),
+('FRSMSO301', 'SO3', N'Đơn hàng nhận GC', 'Processing order', N'ĐƠN HÀNG NHẬN GIA CÔNG', 'PROCESSING ORDER', 'SM', 'SM_prtOrder3.frx', N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="SM_prtOrder3">
+  <Dictionary>
+    <TableDataSource Name="DT1" ReferenceName="Data.DT1" DataType="System.Int32" Enabled="true"/>
+  </Dictionary>
+  <ReportPage Name="Page1">
+    <ReportTitleBand Name="ReportTitle1" Width="718.2" Height="28.35">
+      <TextObject Name="txtTitle" Width="718.2" Height="28.35" Text="ĐƠN HÀNG NHẬN GIA CÔNG" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/>
+    </ReportTitleBand>
+    <ColumnHeaderBand Name="ColumnHeader1" Top="32.35" Width="718.2" Height="18.9">
+      <TextObject Name="txtHead1" Left="0.0" Width="89.8" Height="18.9" Text="Số đơn hàng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead2" Left="89.8" Width="89.8" Height="18.9" Text="Ngày" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead3" Left="179.6" Width="89.8" Height="18.9" Text="Khách hàng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead4" Left="269.3" Width="89.8" Height="18.9" Text="Mặt hàng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead5" Left="359.1" Width="89.8" Height="18.9" Text="Đvt" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead6" Left="448.9" Width="89.8" Height="18.9" Text="Số lượng" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead7" Left="538.7" Width="89.8" Height="18.9" Text="Đơn giá" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead8" Left="628.4" Width="89.8" Height="18.9" Text="Thành tiền" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+    </ColumnHeaderBand>
+    <DataBand Name="Data1" Top="55.25" Width="718.2" Height="18.9" DataSource="DT1">
+      <TextObject Name="txtData1" Left="0.0" Width="89.8" Height="18.9" Text="[DT1.OrderID]"/>
+      <TextObject Name="txtData2" Left="89.8" Width="89.8" Height="18.9" Text="[DT1.OrderDate]"/>
+      <TextObject Name="txtData3" Left="179.6" Width="89.8" Height="18.9" Text="[DT1.ObjectName1]"/>
+      <TextObject Name="txtData4" Left="269.3" Width="89.8" Height="18.9" Text="[DT1.ItemName1]"/>
+      <TextObject Name="txtData5" Left="359.1" Width="89.8" Height="18.9" Text="[DT1.UMID]"/>
+      <TextObject Name="txtData6" Left="448.9" Width="89.8" Height="18.9" Text="[DT1.QtyUM]" HorzAlign="Right"/>
+      <TextObject Name="txtData7" Left="538.7" Width="89.8" Height="18.9" Text="[DT1.UnitUM]" HorzAlign="Right"/>
+      <TextObject Name="txtData8" Left="628.4" Width="89.8" Height="18.9" Text="[DT1.OrglAmtAftVat]" HorzAlign="Right"/>
+    </DataBand>
+  </ReportPage>
+</Report>', 1);
+INSERT INTO FR_tblFastReportSQL (MRowID, DataID, SQLQuery, IsPivot) VALUES
+('FRSMSI101', 'DT1', 'SELECT * FROM [z@OutputName_SM_tmpDelivery] ORDER BY DocumentDate, DocumentID, iRow', 1),
+('FRSMSI201', 'DT1', 'SELECT * FROM [z@OutputName_SM_tmpDelivery] ORDER BY DocumentDate, DocumentID, iRow', 1),
+('FRSMST101', 'DT1', 'SELECT * FROM [z@OutputName_SM_tmpDelivery] ORDER BY DocumentDate, DocumentID, iRow', 1),
+('FRSMST201', 'DT1', 'SELECT * FROM [z@OutputName_SM_tmpDelivery] ORDER BY DocumentDate, DocumentID, iRow', 1),
+('FRSMSO101', 'DT1', 'SELECT * FROM [z@OutputName_SM_tmpOrder] ORDER BY OrderDate, OrderID, iRow', 1),
+('FRSMSO201', 'DT1', 'SELECT * FROM [z@OutputName_SM_tmpOrder] ORDER BY OrderDate, OrderID, iRow', 1),
+('FRSMSO301', 'DT1', 'SELECT * FROM [z@OutputName_SM_tmpOrder] ORDER BY OrderDate, OrderID, iRow', 1);
