@@ -177,6 +177,27 @@ Public Class SMTests
         Dim reopened = Session.Open("SI")
         Pick(reopened, "ObjectID", Customer)
         Assert.Equal(Item & " 2 200 T7K", Cell(reopened, "dgvItem", "ItemID") & " " & Cell(reopened, "dgvItem", "QtyUM") & " " & Cell(reopened, "dgvItem", "BaseAmt") & " " & Cell(reopened, "dgvItem", "StoreID"))
+        ' Printed as the sales note template, the note's line goes to the preview.
+        Dim timer As New Timer With {.Interval = 100}, failed As Exception = Nothing
+        AddHandler timer.Tick, Sub()
+                                   Dim dialog = Application.OpenForms.OfType(Of Welvotro.SM.SM_prtVoucherSI).FirstOrDefault(Function(f) f.Visible)
+                                   If dialog Is Nothing Then Return
+                                   timer.Stop()
+                                   Try
+                                       Session.Enter(dialog, "cmbReportID", "FRSMSI101")
+                                       Session.Press(dialog, "btnPrint")
+                                   Catch ex As Exception
+                                       failed = ex
+                                   Finally
+                                       If dialog.DialogResult = DialogResult.None Then dialog.DialogResult = DialogResult.Cancel
+                                   End Try
+                               End Sub
+        timer.Start()
+        Session.Press(reopened, "btnPrint")
+        timer.Dispose()
+        If failed IsNot Nothing Then Throw failed
+        Assert.Equal({Item & " 2"}, Rows("SELECT CONCAT(ItemID, ' ', ROUND(QtyUM)) FROM `z" & JS_OutputName & "_SM_tmpDelivery`"))
+        Assert.Equal("SI1", reopened.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single().ParaFR.ReportID)
     End Sub
 
     Private Shared Function Proc(name As String, ParamArray paras As Object()) As DataTable
