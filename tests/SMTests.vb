@@ -345,4 +345,26 @@ Public Class SMTests
         Session.Press(screen, "btnSave")
         Assert.Equal({"80 240 240"}, Rows("SELECT CONCAT(ROUND(d.UnitUM), ' ', ROUND(d.OrglAmt), ' ', ROUND(d.BaseAmtBefVat)) FROM SM_tblOrderItem d WHERE d.RowID = 'T7SZL'"))
     End Sub
+    ' The sales order as the user enters it: customer, salesman, payment, type and an item line; saved, it comes back on reopen.
+    <Fact>
+    Public Sub Order_SavesTheOrderEnteredOnTheScreenAndItComesBackOnReopen()
+        Clear()
+        Exec("DELETE d FROM SM_tblOrderItem d JOIN SM_tblOrder o ON o.MRowID = d.MRowID WHERE o.Memo1 = 'T7 đơn hàng'")
+        Exec("DELETE FROM SM_tblOrder WHERE Memo1 = 'T7 đơn hàng'")
+        Dim screen = Session.Open("SO")
+        Session.Press(screen, "btnAdd")
+        For Each box In {"slkObjectID", "slkDebtObjID"}
+            Session.Enter(screen, box, Customer)
+        Next
+        Session.Enter(screen, "txtMemo1", "T7 đơn hàng")
+        Session.Enter(screen, "slkStaffID", Staff)
+        Session.Enter(screen, "cmbPaymentID", Pay)
+        Session.Enter(screen, "cmbiSOType", "0")
+        Line(screen, "dgbItem", "ItemID", Item)
+        Line(screen, "dgbItem", "QtyUM", 5D, "UnitUM", 100D)
+        Save(screen)
+        Dim reopened = Session.Open("SO")
+        Pick(reopened, "Memo1", "T7 đơn hàng")
+        Assert.Equal(Item & " 5 500", Cell(reopened, "dgbItem", "ItemID") & " " & Cell(reopened, "dgbItem", "QtyUM") & " " & Cell(reopened, "dgbItem", "OrglAmt"))
+    End Sub
 End Class
