@@ -367,4 +367,23 @@ Public Class SMTests
         Pick(reopened, "Memo1", "T7 đơn hàng")
         Assert.Equal(Item & " 5 500", Cell(reopened, "dgbItem", "ItemID") & " " & Cell(reopened, "dgbItem", "QtyUM") & " " & Cell(reopened, "dgbItem", "OrglAmt"))
     End Sub
+    ' The quotation as the user enters it: customer, salesman, payment and an item line; saved, it comes back on reopen.
+    <Fact>
+    Public Sub Quote_SavesTheQuotationEnteredOnTheScreenAndItComesBackOnReopen()
+        Clear()
+        Exec("DELETE d FROM SM_tblQuoteItem d JOIN SM_tblQuote q ON q.MRowID = d.MRowID WHERE q.Memo1 = 'T7 báo giá'")
+        Exec("DELETE FROM SM_tblQuote WHERE Memo1 = 'T7 báo giá'")
+        Dim screen = Session.Open("SQ")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "slkObjectID", Customer)
+        Session.Enter(screen, "txtMemo1", "T7 báo giá")
+        Session.Enter(screen, "slkStaffID", Staff)
+        Session.Enter(screen, "cmbPaymentID", Pay)
+        Line(screen, "dgbItem", "ItemID", Item)
+        Line(screen, "dgbItem", "QtyUM", 4D, "UnitUM", 100D)
+        Save(screen)
+        Dim reopened = Session.Open("SQ")
+        Pick(reopened, "Memo1", "T7 báo giá")
+        Assert.Equal(Item & " 4 400", Cell(reopened, "dgbItem", "ItemID") & " " & Cell(reopened, "dgbItem", "QtyUM") & " " & Cell(reopened, "dgbItem", "OrglAmt"))
+    End Sub
 End Class
