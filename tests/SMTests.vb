@@ -177,6 +177,27 @@ Public Class SMTests
         Dim reopened = Session.Open("SI")
         Pick(reopened, "ObjectID", Customer)
         Assert.Equal(Item & " 2 200 T7K", Cell(reopened, "dgvItem", "ItemID") & " " & Cell(reopened, "dgvItem", "QtyUM") & " " & Cell(reopened, "dgvItem", "BaseAmt") & " " & Cell(reopened, "dgvItem", "StoreID"))
+        ' Printed as the sales note template, the note's line goes to the preview.
+        Dim timer As New Timer With {.Interval = 100}, failed As Exception = Nothing
+        AddHandler timer.Tick, Sub()
+                                   Dim dialog = Application.OpenForms.OfType(Of Welvotro.SM.SM_prtVoucherSI).FirstOrDefault(Function(f) f.Visible)
+                                   If dialog Is Nothing Then Return
+                                   timer.Stop()
+                                   Try
+                                       Session.Enter(dialog, "cmbReportID", "FRSMSI101")
+                                       Session.Press(dialog, "btnPrint")
+                                   Catch ex As Exception
+                                       failed = ex
+                                   Finally
+                                       If dialog.DialogResult = DialogResult.None Then dialog.DialogResult = DialogResult.Cancel
+                                   End Try
+                               End Sub
+        timer.Start()
+        Session.Press(reopened, "btnPrint")
+        timer.Dispose()
+        If failed IsNot Nothing Then Throw failed
+        Assert.Equal({Item & " 2"}, Rows("SELECT CONCAT(ItemID, ' ', ROUND(QtyUM)) FROM `z" & JS_OutputName & "_SM_tmpDelivery`"))
+        Assert.Equal("SI1", reopened.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single().ParaFR.ReportID)
     End Sub
 
     Private Shared Function Proc(name As String, ParamArray paras As Object()) As DataTable
@@ -303,5 +324,66 @@ Public Class SMTests
         Exec("INSERT INTO CZ_tblSelectedList (SessionID, UserID, MenuID, MRowID) VALUES ('T7S10', 'ADMIN', 'SO', 'T7SO')")
         Dim picked = Proc("SM_spDeliveryItem_GSO", "SessionID", "T7S10", "TransID", "SI", "IsLoad", False)
         Assert.Equal({"T7SO-1 4 400"}, picked.Rows.Cast(Of DataRow).Select(Function(r) r("SOID") & " " & CDec(r("QtyUM")).ToString("0") & " " & CDec(r("OrglAmt")).ToString("0")).ToArray())
+    End Sub
+    ' The re-pricing screen loads the customer's order lines of the period with the policy's price, and applying it writes the new
+    ' price and amounts into the order.
+    <Fact>
+    Public Sub PriceReset_WritesThePolicysPriceIntoTheOrdersLines()
+        Clear()
+        Exec("DELETE FROM SM_tblOrderItem WHERE RowID = 'T7SZL'")
+        Exec("DELETE FROM SM_tblOrder WHERE MRowID = 'T7SZ'")
+        Exec("INSERT INTO SM_tblOrder (MRowID, OrderID, OrderDate, ObjectID, BranchID) VALUES ('T7SZ', 'T7SZ-1', CURDATE(), '" & Customer & "', '" & JS_BranchID & "')")
+        Exec("INSERT INTO SM_tblOrderItem (RowID, MRowID, ItemID, UMID, QtyUM, UnitUM, OrglAmt, BaseAmt, OrglAmtBefVat, BaseAmtBefVat) VALUES ('T7SZL', 'T7SZ', '" & Item & "', 'CAI', 3, 100, 300, 300, 300, 300)")
+        Exec("INSERT INTO SM_tblPriceMatrix (MRowID, MatrixID, OrglID, Date1, Date2, Memo1, iApp) VALUES ('T7PM3', 'T7M-4', 'VND', CURDATE(), CURDATE(), 'T7 giá mới', 3)")
+        Exec("INSERT INTO SM_tblPriceMatrixItem (MRowID, ItemID, UMID, QtyUM, UnitUM) VALUES ('T7PM3', '" & Item & "', 'CAI', 0, 80)")
+        Dim screen = Session.Open("SMZ1")
+        Session.Enter(screen, "cmbTransID", "SO")
+        Session.Enter(screen, "cmbPeriodID", Today.ToString("yyyy/MM"))
+        Session.Enter(screen, "txtObjectID", Customer)
+        Session.Press(screen, "btnAdd")
+        Session.Press(screen, "btnEdit")
+        Session.Press(screen, "btnSave")
+        Assert.Equal({"80 240 240"}, Rows("SELECT CONCAT(ROUND(d.UnitUM), ' ', ROUND(d.OrglAmt), ' ', ROUND(d.BaseAmtBefVat)) FROM SM_tblOrderItem d WHERE d.RowID = 'T7SZL'"))
+    End Sub
+    ' The sales order as the user enters it: customer, salesman, payment, type and an item line; saved, it comes back on reopen.
+    <Fact>
+    Public Sub Order_SavesTheOrderEnteredOnTheScreenAndItComesBackOnReopen()
+        Clear()
+        Exec("DELETE d FROM SM_tblOrderItem d JOIN SM_tblOrder o ON o.MRowID = d.MRowID WHERE o.Memo1 = 'T7 đơn hàng'")
+        Exec("DELETE FROM SM_tblOrder WHERE Memo1 = 'T7 đơn hàng'")
+        Dim screen = Session.Open("SO")
+        Session.Press(screen, "btnAdd")
+        For Each box In {"slkObjectID", "slkDebtObjID"}
+            Session.Enter(screen, box, Customer)
+        Next
+        Session.Enter(screen, "txtMemo1", "T7 đơn hàng")
+        Session.Enter(screen, "slkStaffID", Staff)
+        Session.Enter(screen, "cmbPaymentID", Pay)
+        Session.Enter(screen, "cmbiSOType", "0")
+        Line(screen, "dgbItem", "ItemID", Item)
+        Line(screen, "dgbItem", "QtyUM", 5D, "UnitUM", 100D)
+        Save(screen)
+        Dim reopened = Session.Open("SO")
+        Pick(reopened, "Memo1", "T7 đơn hàng")
+        Assert.Equal(Item & " 5 500", Cell(reopened, "dgbItem", "ItemID") & " " & Cell(reopened, "dgbItem", "QtyUM") & " " & Cell(reopened, "dgbItem", "OrglAmt"))
+    End Sub
+    ' The quotation as the user enters it: customer, salesman, payment and an item line; saved, it comes back on reopen.
+    <Fact>
+    Public Sub Quote_SavesTheQuotationEnteredOnTheScreenAndItComesBackOnReopen()
+        Clear()
+        Exec("DELETE d FROM SM_tblQuoteItem d JOIN SM_tblQuote q ON q.MRowID = d.MRowID WHERE q.Memo1 = 'T7 báo giá'")
+        Exec("DELETE FROM SM_tblQuote WHERE Memo1 = 'T7 báo giá'")
+        Dim screen = Session.Open("SQ")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "slkObjectID", Customer)
+        Session.Enter(screen, "txtMemo1", "T7 báo giá")
+        Session.Enter(screen, "slkStaffID", Staff)
+        Session.Enter(screen, "cmbPaymentID", Pay)
+        Line(screen, "dgbItem", "ItemID", Item)
+        Line(screen, "dgbItem", "QtyUM", 4D, "UnitUM", 100D)
+        Save(screen)
+        Dim reopened = Session.Open("SQ")
+        Pick(reopened, "Memo1", "T7 báo giá")
+        Assert.Equal(Item & " 4 400", Cell(reopened, "dgbItem", "ItemID") & " " & Cell(reopened, "dgbItem", "QtyUM") & " " & Cell(reopened, "dgbItem", "OrglAmt"))
     End Sub
 End Class
