@@ -230,4 +230,53 @@ Public Class GATests
                         End Sub)
         Assert.Equal({"1050"}, Rows("SELECT CAST(BaseBal AS SIGNED) FROM DM_tblDebtBal WHERE DebtID = 'TGA-DEBT'"))
     End Sub
+
+    ' A receipt of two lines of which a purchase invoice bills one: "not (fully) invoiced" lists only the other, of any date; the
+    ' period lists both, the billed one with its invoice number.
+    <Fact>
+    Public Sub InvoiceStatus_ListsTheReceiptLinesNoInvoiceBillsAndThePeriodsWithTheirInvoice()
+        Exec("DELETE FROM PM_tblInvoiceItem WHERE RowID LIKE 'TGAPI%'")
+        Exec("DELETE FROM PM_tblReceiveItem WHERE MRowID = 'TGAPI'")
+        Exec("DELETE FROM GA_tblEntryDev WHERE MRowID IN ('TGAPI', 'TGAPV')")
+        Exec("DELETE FROM GA_tblEntry WHERE MRowID IN ('TGAPI', 'TGAPV')")
+        Exec("INSERT INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, TransID) VALUES ('TGAPI', 'TGAPI', DATE_ADD(CURDATE(), INTERVAL -60 DAY), 'PI'), ('TGAPV', 'TGAPV', CURDATE(), 'PV')")
+        Exec("INSERT INTO GA_tblEntryDev (MRowID, SessionID, InvNo) VALUES ('TGAPV', '', '0000123')")
+        Exec("INSERT INTO PM_tblReceiveItem (RowID, MRowID, ItemID, QtyUM, BaseAmtBefVat, BaseAmtVat, iRow) VALUES ('TGAPI1', 'TGAPI', 'TGAI1', 10, 1000, 100, 1), ('TGAPI2', 'TGAPI', 'TGAI2', 5, 500, 50, 2)")
+        Exec("INSERT INTO PM_tblInvoiceItem (RowID, MRowID, BaseAmtBefVat, BaseAmtVat) VALUES ('TGAPI1', 'TGAPV', 1000, 100)")
+        Dim screen = Session.Open("GA34")
+        Session.Find(Of AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date1 = Today.AddDays(-60)
+        Session.Find(Of AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date2 = Today
+        Session.Enter(screen, "txtEntryID", "TGAPI")
+        Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
+        Dim listed = Function() Enumerable.Range(0, grid.RowCount).Select(Function(i) grid.GetRowCellValue(i, "ItemID") & " " & grid.GetRowCellValue(i, "InvNo") & " " & CDec(grid.GetRowCellValue(i, "BaseAmtBefVatRM")).ToString("0")).ToArray()
+        Session.Find(Of AP_Option2Chk)(screen, "optPrint").ValueGrp = 1
+        Session.Press(screen, "btnGrid")
+        Assert.Equal({"TGAI2  500"}, listed())
+        Session.Find(Of AP_Option2Chk)(screen, "optPrint").ValueGrp = 2
+        Session.Press(screen, "btnGrid")
+        Assert.Equal({"TGAI1 0000123 0", "TGAI2  500"}, listed())
+    End Sub
+
+    ' A capital contribution paid in cash today raises the closing cash and equity lines by its amount and leaves their opening.
+    <Fact>
+    Public Sub BalanceSheet_PutsTheAccountsBalancesOnTheirLinesAndAddsTheLinesUp()
+        Dim screen = Session.Open("GA41")
+        Session.Find(Of AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date1 = Today
+        Session.Find(Of AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date2 = Today
+        Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
+        Dim lines = Function()
+                        Session.Press(screen, "btnGrid")
+                        Return {"110", "100", "270", "410", "440"}.SelectMany(Function(code)
+                                                                                  Dim i = Enumerable.Range(0, grid.RowCount).First(Function(r) CStr(grid.GetRowCellValue(r, "CodeID")) = code)
+                                                                                  Return {CDec(grid.GetRowCellValue(i, "Amount1")), CDec(grid.GetRowCellValue(i, "Amount2"))}
+                                                                              End Function).ToArray()
+                    End Function
+        Exec("DELETE FROM GA_tblEntryDetail WHERE MRowID = 'TGA-BS'")
+        Exec("DELETE FROM GA_tblEntry WHERE MRowID = 'TGA-BS'")
+        Dim before = lines()
+        Exec("INSERT INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, TransID) VALUES ('TGA-BS', 'TGA-BS', CURDATE(), 'GJ')")
+        Exec("INSERT INTO GA_tblEntryDetail (RowID, MRowID, AccountID, Debit, Credit, iRow, OffsetID) VALUES ('TGA-BSA', 'TGA-BS', '1111', 1000, 0, 1, '1'), ('TGA-BSB', 'TGA-BS', '4111', 0, 1000, 2, '1')")
+        Dim after = lines()
+        Assert.Equal({0D, 1000D, 0D, 1000D, 0D, 1000D, 0D, 1000D, 0D, 1000D}, after.Zip(before, Function(a, b) a - b).ToArray())
+    End Sub
 End Class

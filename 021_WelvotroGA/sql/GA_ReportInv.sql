@@ -59,3 +59,33 @@ BEGIN
 END //
 
 DELIMITER ;
+
+-- The invoice check (GA_rptInvCheck, GA39): the lines between the dates on the VAT account AccountID ('', '%', '<Listed>': the input
+-- 133* and output 3331* ones) whose invoice lacks its number, date or tax code, is dated after its document, or whose VAT differs by
+-- more than 1 from its amount at its rate or from the amount booked; CheckText names each fault.
+DELIMITER //
+
+CREATE PROCEDURE GA_rptInvCheck(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN AccountID VARCHAR(50), IN iData TINYINT,
+    IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
+BEGIN
+    DROP TEMPORARY TABLE IF EXISTS GA_tmpOut;
+    CREATE TEMPORARY TABLE GA_tmpOut AS
+    SELECT q.* FROM (
+        SELECT e.MRowID, e.TransID, e.DocumentID, e.DocumentDate, d.AccountID, d.InvForm, d.InvSeri, d.InvNo, d.InvDate, d.InvName,
+               d.InvCode, d.VatID, IFNULL(t.VatPer, 0) AS VatPer, d.BaseAmtBefVat, d.BaseAmtVat, d.Debit + d.Credit AS BaseAmt,
+               CONCAT_WS('; ', IF(d.InvNo = '', N'Thiếu số hóa đơn', NULL), IF(d.InvDate IS NULL, N'Thiếu ngày hóa đơn', NULL),
+                   IF(d.InvCode = '', N'Thiếu mã số thuế', NULL), IF(d.InvDate > e.DocumentDate, N'Ngày hóa đơn sau ngày chứng từ', NULL),
+                   IF(ABS(d.BaseAmtBefVat * IFNULL(t.VatPer, 0) / 100 - d.BaseAmtVat) > 1, N'Tiền thuế khác thuế suất', NULL),
+                   IF(ABS(d.Debit + d.Credit - d.BaseAmtVat) > 1, N'Tiền thuế khác số hạch toán', NULL)) AS CheckText
+          FROM GA_tblEntry e
+          JOIN GA_tblEntryDetail d ON d.MRowID = e.MRowID AND d.SessionID = ''
+          LEFT JOIN CL_tblVatList t ON t.VatID = d.VatID
+         WHERE e.DocumentDate BETWEEN Date1 AND Date2 AND (IFNULL(iData, 0) = 0 OR e.iData = iData)
+           AND IF(IFNULL(AccountID, '') IN ('', '%', '<Listed>'), d.AccountID LIKE '133%' OR d.AccountID LIKE '3331%',
+                  d.AccountID LIKE CONCAT(AccountID, '%'))) q
+     WHERE q.CheckText <> ''
+     ORDER BY q.DocumentDate, q.DocumentID;
+    CALL GA_spReport_Output(OutputName, 'InvCheck', IsReturn);
+END //
+
+DELIMITER ;

@@ -1,0 +1,76 @@
+-- The statement lines of the balance sheet (BS20) and the income statement (PL20) of Circular 200, with their terms (see GA_FReport.sql).
+INSERT INTO GA_tblFReport (FormID, CodeID, Content1, IsGroup, iRow) VALUES
+('BS20', '100', N'A - TÀI SẢN NGẮN HẠN', 1, 1),
+('BS20', '110', N'I. Tiền và các khoản tương đương tiền', 0, 2),
+('BS20', '120', N'II. Đầu tư tài chính ngắn hạn', 0, 3),
+('BS20', '130', N'III. Các khoản phải thu ngắn hạn', 0, 4),
+('BS20', '140', N'IV. Hàng tồn kho', 0, 5),
+('BS20', '150', N'V. Tài sản ngắn hạn khác', 0, 6),
+('BS20', '200', N'B - TÀI SẢN DÀI HẠN', 1, 7),
+('BS20', '220', N'I. Tài sản cố định', 0, 8),
+('BS20', '240', N'II. Tài sản dở dang dài hạn', 0, 9),
+('BS20', '250', N'III. Đầu tư tài chính dài hạn', 0, 10),
+('BS20', '260', N'IV. Tài sản dài hạn khác', 0, 11),
+('BS20', '270', N'TỔNG CỘNG TÀI SẢN', 1, 12),
+('BS20', '300', N'C - NỢ PHẢI TRẢ', 1, 13),
+('BS20', '310', N'I. Nợ ngắn hạn', 0, 14),
+('BS20', '330', N'II. Nợ dài hạn', 0, 15),
+('BS20', '400', N'D - VỐN CHỦ SỞ HỮU', 1, 16),
+('BS20', '410', N'I. Vốn chủ sở hữu', 0, 17),
+('BS20', '440', N'TỔNG CỘNG NGUỒN VỐN', 1, 18);
+INSERT INTO GA_tblFReportItem (FormID, CodeID, Kind, Ref, Sign) VALUES
+('BS20', '100', 'F', '110', 1), ('BS20', '100', 'F', '120', 1), ('BS20', '100', 'F', '130', 1), ('BS20', '100', 'F', '140', 1), ('BS20', '100', 'F', '150', 1),
+('BS20', '110', 'N', '111', 1), ('BS20', '110', 'N', '112', 1), ('BS20', '110', 'N', '113', 1), ('BS20', '120', 'N', '121', 1), ('BS20', '120', 'N', '128', 1),
+('BS20', '120', 'N', '2291', 1), ('BS20', '130', 'D', '131', 1), ('BS20', '130', 'D', '331', 1), ('BS20', '130', 'N', '136', 1), ('BS20', '130', 'D', '138', 1),
+('BS20', '130', 'N', '141', 1), ('BS20', '130', 'N', '2293', 1), ('BS20', '140', 'N', '15', 1), ('BS20', '140', 'N', '2294', 1), ('BS20', '150', 'N', '242', 1),
+('BS20', '150', 'N', '133', 1), ('BS20', '150', 'D', '333', 1), ('BS20', '200', 'F', '220', 1), ('BS20', '200', 'F', '250', 1), ('BS20', '200', 'F', '240', 1),
+('BS20', '200', 'F', '260', 1), ('BS20', '220', 'N', '211', 1), ('BS20', '220', 'N', '212', 1), ('BS20', '220', 'N', '213', 1), ('BS20', '220', 'N', '214', 1),
+('BS20', '240', 'N', '241', 1), ('BS20', '250', 'N', '221', 1), ('BS20', '250', 'N', '222', 1), ('BS20', '250', 'N', '228', 1), ('BS20', '250', 'N', '2292', 1),
+('BS20', '260', 'N', '243', 1), ('BS20', '260', 'N', '244', 1), ('BS20', '270', 'F', '100', 1), ('BS20', '270', 'F', '200', 1), ('BS20', '300', 'F', '310', 1),
+('BS20', '300', 'F', '330', 1), ('BS20', '310', 'C', '331', 1), ('BS20', '310', 'C', '131', 1), ('BS20', '310', 'C', '333', 1), ('BS20', '310', 'K', '334', 1),
+('BS20', '310', 'K', '335', 1), ('BS20', '310', 'K', '336', 1), ('BS20', '310', 'C', '338', 1), ('BS20', '310', 'K', '341', 1), ('BS20', '310', 'K', '352', 1),
+('BS20', '310', 'K', '353', 1), ('BS20', '330', 'K', '343', 1), ('BS20', '330', 'K', '344', 1), ('BS20', '330', 'K', '347', 1), ('BS20', '400', 'F', '410', 1),
+('BS20', '410', 'K', '411', 1), ('BS20', '410', 'K', '412', 1), ('BS20', '410', 'K', '413', 1), ('BS20', '410', 'K', '414', 1), ('BS20', '410', 'K', '418', 1),
+('BS20', '410', 'K', '419', 1), ('BS20', '410', 'K', '421', 1), ('BS20', '410', 'K', '441', 1), ('BS20', '440', 'F', '300', 1), ('BS20', '440', 'F', '400', 1);
+INSERT INTO GA_tblFReport (FormID, CodeID, Content1, IsGroup, iRow) VALUES
+('PL20', '01', N'1. Doanh thu bán hàng và cung cấp dịch vụ', 0, 1),
+('PL20', '02', N'2. Các khoản giảm trừ doanh thu', 0, 2),
+('PL20', '10', N'3. Doanh thu thuần về bán hàng và cung cấp dịch vụ', 1, 3),
+('PL20', '11', N'4. Giá vốn hàng bán', 0, 4),
+('PL20', '20', N'5. Lợi nhuận gộp về bán hàng và cung cấp dịch vụ', 1, 5),
+('PL20', '21', N'6. Doanh thu hoạt động tài chính', 0, 6),
+('PL20', '22', N'7. Chi phí tài chính', 0, 7),
+('PL20', '25', N'8. Chi phí bán hàng', 0, 8),
+('PL20', '26', N'9. Chi phí quản lý doanh nghiệp', 0, 9),
+('PL20', '30', N'10. Lợi nhuận thuần từ hoạt động kinh doanh', 1, 10),
+('PL20', '31', N'11. Thu nhập khác', 0, 11),
+('PL20', '32', N'12. Chi phí khác', 0, 12),
+('PL20', '40', N'13. Lợi nhuận khác', 1, 13),
+('PL20', '50', N'14. Tổng lợi nhuận kế toán trước thuế', 1, 14),
+('PL20', '51', N'15. Chi phí thuế thu nhập doanh nghiệp', 0, 15),
+('PL20', '60', N'16. Lợi nhuận sau thuế thu nhập doanh nghiệp', 1, 16);
+INSERT INTO GA_tblFReportItem (FormID, CodeID, Kind, Ref, Sign) VALUES
+('PL20', '01', 'M', '511', 1), ('PL20', '02', 'P', '521', 1), ('PL20', '10', 'F', '01', 1), ('PL20', '10', 'F', '02', -1), ('PL20', '11', 'P', '632', 1),
+('PL20', '20', 'F', '10', 1), ('PL20', '20', 'F', '11', -1), ('PL20', '21', 'M', '515', 1), ('PL20', '22', 'P', '635', 1), ('PL20', '25', 'P', '641', 1),
+('PL20', '26', 'P', '642', 1), ('PL20', '30', 'F', '20', 1), ('PL20', '30', 'F', '21', 1), ('PL20', '30', 'F', '22', -1), ('PL20', '30', 'F', '25', -1),
+('PL20', '30', 'F', '26', -1), ('PL20', '31', 'M', '711', 1), ('PL20', '32', 'P', '811', 1), ('PL20', '40', 'F', '31', 1), ('PL20', '40', 'F', '32', -1),
+('PL20', '50', 'F', '30', 1), ('PL20', '50', 'F', '40', 1), ('PL20', '51', 'P', '821', 1), ('PL20', '60', 'F', '50', 1), ('PL20', '60', 'F', '51', -1);
+-- Their banded layouts: the line in the fixed band, its two amounts beside it.
+INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly, IsCount, IsFilterRow, IsGroupPanel, IsShowFooter) VALUES ('GA41', N'Cân đối kế toán', 1, 0, 0, 0, 0);
+INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex, IsSum, IsFixed, IsVisible) VALUES
+('GA41', 'CodeID', 'CodeID', N'Mã số', 60, 4, 0, '', 0, 0, 1, 1),
+('GA41', 'Content1', 'Content1', N'Chỉ tiêu', 350, 4, 0, '', 1, 0, 1, 1),
+('GA41', 'Content2', 'Content2', N'Chỉ tiêu (2)', 200, 4, 0, '', 2, 0, 0, 0),
+('GA41', 'IsGroup', 'IsGroup', N'Nhóm', 50, 1, 0, '', 3, 0, 0, 0),
+('GA41', 'Amount1', 'Amount1', N'Số đầu kỳ', 130, 2, 0, 'B', 4, 0, 0, 1),
+('GA41', 'Amount2', 'Amount2', N'Số cuối kỳ', 130, 2, 0, 'B', 5, 0, 0, 1),
+('GA41', 'iRow', 'iRow', N'STT', 40, 1, 0, '', 6, 0, 0, 0);
+INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly, IsCount, IsFilterRow, IsGroupPanel, IsShowFooter) VALUES ('GA42', N'Báo cáo KQHĐKD', 1, 0, 0, 0, 0);
+INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex, IsSum, IsFixed, IsVisible) VALUES
+('GA42', 'CodeID', 'CodeID', N'Mã số', 60, 4, 0, '', 0, 0, 1, 1),
+('GA42', 'Content1', 'Content1', N'Chỉ tiêu', 350, 4, 0, '', 1, 0, 1, 1),
+('GA42', 'Content2', 'Content2', N'Chỉ tiêu (2)', 200, 4, 0, '', 2, 0, 0, 0),
+('GA42', 'IsGroup', 'IsGroup', N'Nhóm', 50, 1, 0, '', 3, 0, 0, 0),
+('GA42', 'Amount1', 'Amount1', N'Kỳ trước', 130, 2, 0, 'B', 4, 0, 0, 1),
+('GA42', 'Amount2', 'Amount2', N'Kỳ này', 130, 2, 0, 'B', 5, 0, 0, 1),
+('GA42', 'iRow', 'iRow', N'STT', 40, 1, 0, '', 6, 0, 0, 0);
