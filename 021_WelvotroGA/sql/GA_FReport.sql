@@ -1,8 +1,8 @@
--- The balance sheet (GA_rptFReportBS, GA41) and the income statement (GA_rptFReportPL, GA42) on their statement lines: each line of
--- a form (BS20, PL20: the forms of Circular 200) adds up its terms in GA_tblFReportItem, each with its sign: F another line's
+-- The balance sheet (GA_rptFReportBS, GA41), the income statement (GA_rptFReportPL, GA42) and the cash flows (GA_rptFReportCF, GA43)
+-- on their statement lines: each line of a form (BS20, PL20, CF20: the forms of Circular 200) adds up its terms in GA_tblFReportItem, each with its sign: F another line's
 -- amount; N the net debit (K the net credit) of the accounts under Ref; D the debit (C the credit) balances of those accounts taken
 -- object by object; P the net debit (M the net credit) of their lines in the period, the closing entries (any entry with a line on
--- 911) left out.
+-- 911) left out; X the cash (11*) that lines of the cash-flow line Ref (CFID) brought in, O the cash at the start of the period.
 
 CREATE TABLE GA_tblFReport (
     FormID   VARCHAR(10)  NOT NULL,
@@ -32,23 +32,27 @@ BEGIN
     DECLARE i INT DEFAULT 0;
     DROP TEMPORARY TABLE IF EXISTS GA_tmpFBal;
     CREATE TEMPORARY TABLE GA_tmpFBal AS
-    SELECT d.AccountID, d.DebtObjID,
+    SELECT d.AccountID, d.DebtObjID, d.CFID,
+           SUM(IF(e.DocumentDate <= DATE_SUB(Date1, INTERVAL DATEDIFF(Date2, Date0) + 1 DAY), d.Debit - d.Credit, 0)) AS Open1,
+           SUM(IF(e.DocumentDate < Date0, d.Debit - d.Credit, 0)) AS Open2,
            SUM(IF(e.DocumentDate <= Date1 AND (NOT IsPeriod OR e.DocumentDate > DATE_SUB(Date1, INTERVAL DATEDIFF(Date2, Date0) + 1 DAY)), d.Debit - d.Credit, 0)) AS Bal1,
            SUM(IF(NOT IsPeriod OR e.DocumentDate >= Date0, d.Debit - d.Credit, 0)) AS Bal2
       FROM GA_tblEntry e JOIN GA_tblEntryDetail d ON d.MRowID = e.MRowID AND d.SessionID = ''
      WHERE e.DocumentDate <= Date2 AND (IFNULL(iData, 0) = 0 OR e.iData = iData)
        AND (NOT IsPeriod OR NOT EXISTS (SELECT 1 FROM GA_tblEntryDetail c WHERE c.MRowID = e.MRowID AND c.SessionID = '' AND c.AccountID LIKE '911%'))
-     GROUP BY d.AccountID, d.DebtObjID;
+     GROUP BY d.AccountID, d.DebtObjID, d.CFID;
     DROP TEMPORARY TABLE IF EXISTS GA_tmpFLine;
     CREATE TEMPORARY TABLE GA_tmpFLine AS
     SELECT f.CodeID,
            IFNULL((SELECT SUM(t.Sign * CASE t.Kind WHEN 'D' THEN GREATEST(b.Bal1, 0) WHEN 'C' THEN GREATEST(-b.Bal1, 0)
-                                   WHEN 'K' THEN -b.Bal1 WHEN 'M' THEN -b.Bal1 ELSE b.Bal1 END)
-                     FROM GA_tblFReportItem t JOIN GA_tmpFBal b ON b.AccountID LIKE CONCAT(t.Ref, '%')
+                                   WHEN 'K' THEN -b.Bal1 WHEN 'M' THEN -b.Bal1 WHEN 'O' THEN b.Open1 ELSE b.Bal1 END)
+                     FROM GA_tblFReportItem t JOIN GA_tmpFBal b ON IF(t.Kind = 'X', b.CFID = t.Ref AND b.AccountID LIKE '11%',
+                          b.AccountID LIKE CONCAT(t.Ref, '%'))
                     WHERE t.FormID = f.FormID AND t.CodeID = f.CodeID AND t.Kind <> 'F'), 0) AS Acct1,
            IFNULL((SELECT SUM(t.Sign * CASE t.Kind WHEN 'D' THEN GREATEST(b.Bal2, 0) WHEN 'C' THEN GREATEST(-b.Bal2, 0)
-                                   WHEN 'K' THEN -b.Bal2 WHEN 'M' THEN -b.Bal2 ELSE b.Bal2 END)
-                     FROM GA_tblFReportItem t JOIN GA_tmpFBal b ON b.AccountID LIKE CONCAT(t.Ref, '%')
+                                   WHEN 'K' THEN -b.Bal2 WHEN 'M' THEN -b.Bal2 WHEN 'O' THEN b.Open2 ELSE b.Bal2 END)
+                     FROM GA_tblFReportItem t JOIN GA_tmpFBal b ON IF(t.Kind = 'X', b.CFID = t.Ref AND b.AccountID LIKE '11%',
+                          b.AccountID LIKE CONCAT(t.Ref, '%'))
                     WHERE t.FormID = f.FormID AND t.CodeID = f.CodeID AND t.Kind <> 'F'), 0) AS Acct2,
            CAST(0 AS DECIMAL(18,4)) AS Amount1, CAST(0 AS DECIMAL(18,4)) AS Amount2
       FROM GA_tblFReport f WHERE f.FormID = FormID;
@@ -92,6 +96,18 @@ CREATE PROCEDURE GA_rptFReportPL(IN SessionID VARCHAR(20), IN PeriodID VARCHAR(1
 BEGIN
     CALL GA_spFReport_Calc(IF(iReport = 2, 'PL15', 'PL20'), TRUE, Date1, DATE_SUB(Date1, INTERVAL 1 DAY), Date2, iData);
     CALL GA_spReport_Output(OutputName, 'FReportPL', IsReturn);
+END //
+
+-- Cash flows by the direct method from the cash-flow line (CFID) of each cash line: Amount2 for the period Date1..Date2, Amount1 for
+-- the period as long just before it.
+CREATE PROCEDURE GA_rptFReportCF(IN SessionID VARCHAR(20), IN PeriodID VARCHAR(10), IN Date1 DATE, IN Date2 DATE, IN iData TINYINT,
+    IN iMethod TINYINT, IN iSource TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
+BEGIN
+    CALL GA_spFReport_Calc('CF20', TRUE, Date1, DATE_SUB(Date1, INTERVAL 1 DAY), Date2, iData);
+    SET @GA_sql = CONCAT('CREATE OR REPLACE TABLE `z', REPLACE(CONCAT(IFNULL(OutputName, ''), '_GA_tmpFReportCF'), '`', '``'),
+        '` AS SELECT o.* FROM GA_tmpOut o');
+    PREPARE GA_stmt FROM @GA_sql; EXECUTE GA_stmt; DEALLOCATE PREPARE GA_stmt;
+    CALL GA_spReport_Output(OutputName, 'FReportCF', IsReturn);
 END //
 
 DELIMITER ;

@@ -1,4 +1,5 @@
--- The statement lines of the balance sheet (BS20) and the income statement (PL20) of Circular 200, with their terms (see GA_FReport.sql).
+-- The statement lines of the balance sheet (BS20), the income statement (PL20) and the cash flows (CF20) of Circular 200, with their
+-- terms (see GA_FReport.sql); the cash-flow lines take the names of GA_tblFReportCF.
 INSERT INTO GA_tblFReport (FormID, CodeID, Content1, IsGroup, iRow) VALUES
 ('BS20', '100', N'A - TÀI SẢN NGẮN HẠN', 1, 1),
 ('BS20', '110', N'I. Tiền và các khoản tương đương tiền', 0, 2),
@@ -55,6 +56,26 @@ INSERT INTO GA_tblFReportItem (FormID, CodeID, Kind, Ref, Sign) VALUES
 ('PL20', '26', 'P', '642', 1), ('PL20', '30', 'F', '20', 1), ('PL20', '30', 'F', '21', 1), ('PL20', '30', 'F', '22', -1), ('PL20', '30', 'F', '25', -1),
 ('PL20', '30', 'F', '26', -1), ('PL20', '31', 'M', '711', 1), ('PL20', '32', 'P', '811', 1), ('PL20', '40', 'F', '31', 1), ('PL20', '40', 'F', '32', -1),
 ('PL20', '50', 'F', '30', 1), ('PL20', '50', 'F', '40', 1), ('PL20', '51', 'P', '821', 1), ('PL20', '60', 'F', '50', 1), ('PL20', '60', 'F', '51', -1);
+INSERT INTO GA_tblFReport (FormID, CodeID, Content1, IsGroup, iRow) VALUES
+('CF20', '20', N'Lưu chuyển tiền thuần từ hoạt động kinh doanh', 1, 8),
+('CF20', '30', N'Lưu chuyển tiền thuần từ hoạt động đầu tư', 1, 16),
+('CF20', '40', N'Lưu chuyển tiền thuần từ hoạt động tài chính', 1, 23),
+('CF20', '50', N'Lưu chuyển tiền thuần trong kỳ', 1, 24),
+('CF20', '60', N'Tiền và tương đương tiền đầu kỳ', 1, 25),
+('CF20', '70', N'Tiền và tương đương tiền cuối kỳ', 1, 26);
+INSERT INTO GA_tblFReport (FormID, CodeID, Content1, Content2, IsGroup, iRow) SELECT 'CF20', f.CFID, f.CFName1, f.CFName2, 0, f.CFID FROM GA_tblFReportCF f;
+UPDATE GA_tblFReport SET iRow = CASE CodeID WHEN '20' THEN 79 WHEN '30' THEN 279 WHEN '40' THEN 369 ELSE CodeID * 10 END WHERE FormID = 'CF20';
+INSERT INTO GA_tblFReportItem (FormID, CodeID, Kind, Ref, Sign) VALUES
+('CF20', '01', 'X', '01', 1), ('CF20', '02', 'X', '02', 1), ('CF20', '03', 'X', '03', 1), ('CF20', '04', 'X', '04', 1), ('CF20', '05', 'X', '05', 1),
+('CF20', '06', 'X', '06', 1), ('CF20', '07', 'X', '07', 1), ('CF20', '20', 'F', '01', 1), ('CF20', '20', 'F', '02', 1), ('CF20', '20', 'F', '03', 1),
+('CF20', '20', 'F', '04', 1), ('CF20', '20', 'F', '05', 1), ('CF20', '20', 'F', '06', 1), ('CF20', '20', 'F', '07', 1), ('CF20', '21', 'X', '21', 1),
+('CF20', '22', 'X', '22', 1), ('CF20', '23', 'X', '23', 1), ('CF20', '24', 'X', '24', 1), ('CF20', '25', 'X', '25', 1), ('CF20', '26', 'X', '26', 1),
+('CF20', '27', 'X', '27', 1), ('CF20', '30', 'F', '21', 1), ('CF20', '30', 'F', '22', 1), ('CF20', '30', 'F', '23', 1), ('CF20', '30', 'F', '24', 1),
+('CF20', '30', 'F', '25', 1), ('CF20', '30', 'F', '26', 1), ('CF20', '30', 'F', '27', 1), ('CF20', '31', 'X', '31', 1), ('CF20', '32', 'X', '32', 1),
+('CF20', '33', 'X', '33', 1), ('CF20', '34', 'X', '34', 1), ('CF20', '35', 'X', '35', 1), ('CF20', '36', 'X', '36', 1), ('CF20', '40', 'F', '31', 1),
+('CF20', '40', 'F', '32', 1), ('CF20', '40', 'F', '33', 1), ('CF20', '40', 'F', '34', 1), ('CF20', '40', 'F', '35', 1), ('CF20', '40', 'F', '36', 1),
+('CF20', '50', 'F', '20', 1), ('CF20', '50', 'F', '30', 1), ('CF20', '50', 'F', '40', 1), ('CF20', '60', 'O', '111', 1), ('CF20', '60', 'O', '112', 1),
+('CF20', '60', 'O', '113', 1), ('CF20', '70', 'F', '50', 1), ('CF20', '70', 'F', '60', 1);
 -- Their banded layouts: the line in the fixed band, its two amounts beside it.
 INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly, IsCount, IsFilterRow, IsGroupPanel, IsShowFooter) VALUES ('GA41', N'Cân đối kế toán', 1, 0, 0, 0, 0);
 INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex, IsSum, IsFixed, IsVisible) VALUES
@@ -74,3 +95,12 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('GA42', 'Amount1', 'Amount1', N'Kỳ trước', 130, 2, 0, 'B', 4, 0, 0, 1),
 ('GA42', 'Amount2', 'Amount2', N'Kỳ này', 130, 2, 0, 'B', 5, 0, 0, 1),
 ('GA42', 'iRow', 'iRow', N'STT', 40, 1, 0, '', 6, 0, 0, 0);
+INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly, IsCount, IsFilterRow, IsGroupPanel, IsShowFooter) VALUES ('GA43', N'Báo cáo Lưu chuyển tiền tệ', 1, 0, 0, 0, 0);
+INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex, IsSum, IsFixed, IsVisible) VALUES
+('GA43', 'CodeID', 'CodeID', N'Mã số', 60, 4, 0, '', 0, 0, 1, 1),
+('GA43', 'Content1', 'Content1', N'Chỉ tiêu', 350, 4, 0, '', 1, 0, 1, 1),
+('GA43', 'Content2', 'Content2', N'Chỉ tiêu (2)', 200, 4, 0, '', 2, 0, 0, 0),
+('GA43', 'IsGroup', 'IsGroup', N'Nhóm', 50, 1, 0, '', 3, 0, 0, 0),
+('GA43', 'Amount1', 'Amount1', N'Kỳ trước', 130, 2, 0, 'B', 4, 0, 0, 1),
+('GA43', 'Amount2', 'Amount2', N'Kỳ này', 130, 2, 0, 'B', 5, 0, 0, 1),
+('GA43', 'iRow', 'iRow', N'STT', 40, 1, 0, '', 6, 0, 0, 0);
