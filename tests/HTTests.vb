@@ -215,6 +215,18 @@ Public Class HTTests
         Next
         Assert.Equal("HTT8,HTTN", CStr(Scalar("SELECT GROUP_CONCAT(ShiftID ORDER BY ShiftID) FROM HT_tblShiftList WHERE ShiftID LIKE 'HTT%'")))
     End Sub
+
+    ' Reads the sheets already put as z<OutputName>_<sheet> tables through the screen's find-bar Excel import (HT_frmImport on this period),
+    ' answering the workbook dialog and any list of refused lines with OK.
+    Private Shared Sub Import(code As String)
+        Dim screen = Session.Open(code)
+        OnDialog(Of HT.HT_frmImport)(Sub(f)
+                                         Using Session.Answer(DialogResult.OK)
+                                             Session.Press(f, "btnPrint")
+                                         End Using
+                                     End Sub, Sub() Session.Find(Of JS_Button)(screen, "btnTool").MenuStrip.Items("btnExcel").PerformClick())
+    End Sub
+
     ' HTV's Excel import (HT_frmImport, the sheet read into z<OutputName>_HT_tmpTimeVert): a sheet a department, and nothing at all while
     ' one line names an employee not on the list.
     <Fact>
@@ -224,14 +236,51 @@ Public Class HTTests
         For Each wrong In {True, False}
             Exec("CREATE OR REPLACE TABLE " & sheet & " (EmpID VARCHAR(20), WorkDate DATE, ShiftID VARCHAR(20), WorkHour1 DECIMAL(18,2), WorkHour2 DECIMAL(18,2))")
             Exec("INSERT INTO " & sheet & " VALUES ('HTT1', " & day & ", 'HTT8', 8, 0), ('HTT2', " & day & ", 'HTT8', 6, 0)" & If(wrong, ", ('HTTX', " & day & ", 'HTT8', 8, 0)", ""))
-            Dim screen = Session.Open("HTV")
-            OnDialog(Of HT.HT_frmImport)(Sub(f)
-                                             Using Session.Answer(DialogResult.OK)
-                                                 Session.Press(f, "btnPrint")
-                                             End Using
-                                         End Sub, Sub() Session.Find(Of JS_Button)(screen, "btnTool").MenuStrip.Items("btnExcel").PerformClick())
+            Import("HTV")
             Assert.Equal(If(wrong, "0", "1|HTTD|HTV|Nhập từ Excel|HTT1:8.00,HTT2:6.00"), CStr(Scalar("SELECT IFNULL(CONCAT(COUNT(DISTINCT h.MRowID), '|', MAX(h.DepartID), '|', MAX(h.MenuID), '|', " &
                 "MAX(h.Memo1), '|', GROUP_CONCAT(d.EmpRowID, ':', d.WorkHour1 ORDER BY d.EmpRowID)), '0') FROM HT_tblTime h JOIN HT_tblTimeDetail d ON d.MRowID = h.MRowID")))
         Next
+    End Sub
+
+    ' HT21's pieces by day columns, a line a day with pieces, and nothing while a line names a series not on the list; HT25's group sheet of a
+    ' department for the month with the staff that share its pieces.
+    <Fact>
+    Public Sub PieceImports_SpreadTheDayColumnsAndMakeTheGroupSheetWithItsStaff()
+        Rows()
+        Exec("DELETE FROM HT_tblItemDetail") : Exec("DELETE FROM HT_tblItemEmp") : Exec("DELETE FROM HT_tblItem")
+        Exec("INSERT IGNORE INTO CL_tblItemSeries (SeriesID, SeriesName1) VALUES ('HTTS', 'Dòng thử')")
+        Dim z = "`z" & JS_OutputName & "_HT_tmpItem", days = String.Join(", ", Enumerable.Range(1, 31).Select(Function(i) "Day" & i.ToString("00") & " DECIMAL(18,2)"))
+        Dim lines = "SELECT IFNULL(GROUP_CONCAT(h.MenuID, ':', d.EmpRowID, ':', DAY(IFNULL(d.WorkDate, h.WorkDate)), ':', d.QtyUM ORDER BY d.EmpRowID, d.WorkDate), '') FROM HT_tblItem h JOIN HT_tblItemDetail d ON d.MRowID = h.MRowID"
+        For Each wrong In {True, False}
+            Exec("CREATE OR REPLACE TABLE " & z & "Hori` (EmpID VARCHAR(20), MachineID VARCHAR(20), SeriesID VARCHAR(20), ItemID VARCHAR(20), StepID VARCHAR(20), UMID VARCHAR(20), " & days & ")")
+            Exec("INSERT INTO " & z & "Hori` (EmpID, SeriesID, Day01, Day03) VALUES ('HTT1', 'HTTS', 5, 7), ('HTT2', 'HTTS', 0, 2)" & If(wrong, ", ('HTT2', 'HTTX', 1, 0)", ""))
+            Import("HT21")
+            Assert.Equal(If(wrong, "", "HT21:HTT1:1:5.0000,HT21:HTT1:3:7.0000,HT21:HTT2:3:2.0000"), CStr(Scalar(lines)))
+        Next
+
+        Exec("DELETE FROM HT_tblItemDetail") : Exec("DELETE FROM HT_tblItem")
+        Exec("CREATE OR REPLACE TABLE " & z & "GroupItem` (DepartID VARCHAR(20), WorkDate DATE, MachineID VARCHAR(20), SeriesID VARCHAR(20), ItemID VARCHAR(20), StepID VARCHAR(20), UMID VARCHAR(20), QtyUM DECIMAL(18,2))")
+        Exec("INSERT INTO " & z & "GroupItem` (DepartID, SeriesID, QtyUM) VALUES ('HTTD', 'HTTS', 100)")
+        Exec("CREATE OR REPLACE TABLE " & z & "GroupEmp` (DepartID VARCHAR(20), WorkDate DATE, EmpID VARCHAR(20), WorkHour DECIMAL(18,2))")
+        Exec("INSERT INTO " & z & "GroupEmp` (DepartID, EmpID, WorkHour) VALUES ('HTTD', 'HTT1', 100), ('HTTD', 'HTT2', 50)")
+        Import("HT25")
+        Exec("DROP TABLE " & z & "GroupEmp`")
+        Assert.Equal("HT25:HTTD:" & JS_Date2(JS_CurrentDate).Day & ":100.0000|HTT1:100.00,HTT2:50.00", CStr(Scalar("SELECT CONCAT(h.MenuID, ':', h.DepartID, ':', DAY(h.WorkDate), ':', d.QtyUM, '|', " &
+            "(SELECT GROUP_CONCAT(e.EmpRowID, ':', e.WorkHour ORDER BY e.EmpRowID) FROM HT_tblItemEmp e WHERE e.MRowID = h.MRowID)) FROM HT_tblItem h JOIN HT_tblItemDetail d ON d.MRowID = h.MRowID")))
+    End Sub
+
+    ' HT49 saves the standard days into the period picked on its grid, which shows this year's periods only.
+    <Fact>
+    Public Sub PeriodList_SavesTheStandardDaysOfThePeriodPicked()
+        Exec("UPDATE AD_tblPeriodList SET WorkDay1 = 0")
+        Dim period = Today.Year & "/03"
+        Dim screen = Session.Open("HT49")
+        Dim grid = Session.Find(Of GridView)(screen, "dgvList")
+        grid.FocusedRowHandle = Enumerable.Range(0, grid.RowCount).Single(Function(i) CStr(grid.GetRowCellValue(i, "PeriodID")) = period)
+        Application.DoEvents()
+        Session.Press(screen, "btnEdit")
+        Session.Enter(screen, "nudWorkDay1", 22D)
+        Session.Press(screen, "btnSave")
+        Assert.Equal(period, CStr(Scalar("SELECT GROUP_CONCAT(PeriodID) FROM AD_tblPeriodList WHERE WorkDay1 = 22")))
     End Sub
 End Class

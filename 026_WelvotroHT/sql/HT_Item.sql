@@ -216,10 +216,10 @@ BEGIN
     CALL HT_spItem_Imp(OutputName, 'HT_tmpItemVert');
 END //
 
--- HT22's pieces read from Excel (z<OutputName>_HT_tmpItemVert: EmpID, WorkDate, MachineID, SeriesID, ItemID, StepID, UMID, QtyUM) as a sheet a
--- department (the employee's on Date2); lines naming an employee, item or series not on the lists, or a day outside Date1..Date2, come back and
--- nothing is saved; else nothing comes back.
-CREATE PROCEDURE HT_spItemVert_Imp(IN Date1 DATE, IN Date2 DATE, IN CreatorID VARCHAR(20), IN OutputName VARCHAR(100))
+-- Pieces read from Excel (Src: EmpID, WorkDate, MachineID, SeriesID, ItemID, StepID, UMID, QtyUM) as a sheet of MenuID a department (the
+-- employee's on Date2); lines naming an employee, item or series not on the lists, or a day outside Date1..Date2, come back and nothing is
+-- saved; else nothing comes back.
+CREATE PROCEDURE HT_spItem_ImpLines(IN MenuID VARCHAR(10), IN Date1 DATE, IN Date2 DATE, IN CreatorID VARCHAR(20), IN Src TEXT)
 BEGIN
     CALL HR_spEmpList_OnDate(Date2);
     DROP TEMPORARY TABLE IF EXISTS HT_tmpItem;
@@ -227,8 +227,7 @@ BEGIN
                          'CAST(IFNULL(s.MachineID, '''') AS CHAR(50)) AS MachineID, CAST(IFNULL(s.SeriesID, '''') AS CHAR(50)) AS SeriesID, ',
                          'CAST(IFNULL(s.ItemID, '''') AS CHAR(50)) AS ItemID, CAST(IFNULL(s.StepID, '''') AS CHAR(50)) AS StepID, CAST(IFNULL(s.UMID, '''') AS CHAR(50)) AS UMID, ',
                          'CAST(IFNULL(s.QtyUM, 0) AS DECIMAL(18,4)) AS QtyUM, e.EmpRowID, IFNULL(e.BranchID3, '''') AS BranchID, IFNULL(e.DepartID3, '''') AS DepartID, ',
-                         'IFNULL(e.EmpName, '''') AS EmpName, CAST('''' AS CHAR(100)) AS Error FROM `z', REPLACE(OutputName, '`', ''), '_HT_tmpItemVert` s ',
-                         'LEFT JOIN HR_tmpEmp e ON e.EmpID = s.EmpID');
+                         'IFNULL(e.EmpName, '''') AS EmpName, CAST('''' AS CHAR(100)) AS Error FROM (', Src, ') s LEFT JOIN HR_tmpEmp e ON e.EmpID = s.EmpID');
     PREPARE HT_stmt FROM @HT_sql;
     EXECUTE HT_stmt;
     DEALLOCATE PREPARE HT_stmt;
@@ -244,7 +243,7 @@ BEGIN
         CREATE TEMPORARY TABLE HT_tmpImpSheet AS SELECT DISTINCT i.BranchID, i.DepartID, CAST('' AS CHAR(20)) AS MRowID FROM HT_tmpItem i;
         UPDATE HT_tmpImpSheet h SET h.MRowID = LEFT(REPLACE(UUID(), '-', ''), 20);
         INSERT INTO HT_tblItem (MRowID, MenuID, BranchID, DepartID, PeriodID, Date1, Date2, Memo1, CreatorID)
-        SELECT h.MRowID, 'HT22', h.BranchID, h.DepartID, HT_fnPeriodID(Date1), Date1, Date2, N'Nhập từ Excel', IFNULL(CreatorID, '') FROM HT_tmpImpSheet h;
+        SELECT h.MRowID, MenuID, h.BranchID, h.DepartID, HT_fnPeriodID(Date1), Date1, Date2, N'Nhập từ Excel', IFNULL(CreatorID, '') FROM HT_tmpImpSheet h;
         INSERT INTO HT_tblItemDetail (MRowID, EmpRowID, WorkDate, MachineID, SeriesID, ItemID, StepID, UMID, QtyUM)
         SELECT h.MRowID, i.EmpRowID, i.WorkDate, i.MachineID, i.SeriesID, i.ItemID, i.StepID, i.UMID, i.QtyUM
           FROM HT_tmpItem i JOIN HT_tmpImpSheet h ON h.BranchID = i.BranchID AND h.DepartID = i.DepartID;
@@ -252,6 +251,12 @@ BEGIN
     END IF;
     SELECT i.EmpID, i.EmpName, i.WorkDate, i.SeriesID, i.ItemID, i.Error FROM HT_tmpItem i WHERE i.Error <> '' ORDER BY i.EmpID, i.WorkDate;
     DROP TEMPORARY TABLE IF EXISTS HT_tmpItem;
+END //
+
+-- HT22's pieces from z<OutputName>_HT_tmpItemVert, by day rows.
+CREATE PROCEDURE HT_spItemVert_Imp(IN Date1 DATE, IN Date2 DATE, IN CreatorID VARCHAR(20), IN OutputName VARCHAR(100))
+BEGIN
+    CALL HT_spItem_ImpLines('HT22', Date1, Date2, CreatorID, CONCAT('SELECT * FROM `z', REPLACE(OutputName, '`', ''), '_HT_tmpItemVert`'));
 END //
 
 CREATE PROCEDURE HT_prtItemVert(IN SessionID VARCHAR(20), IN OutputName VARCHAR(100))
@@ -368,9 +373,19 @@ BEGIN
     DEALLOCATE PREPARE HT_stmt;
 END //
 
+-- HT21's pieces from z<OutputName>_HT_tmpItemHori, by day columns (Day01..Day31 of Date1's month): a line a day with pieces.
 CREATE PROCEDURE HT_spItemHori_Imp(IN Date1 DATE, IN Date2 DATE, IN CreatorID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
-    CALL HT_spItemHoriDetail_Imp(OutputName);
+    DECLARE i INT DEFAULT 1;
+    DECLARE vSrc TEXT DEFAULT '';
+    SET @HT_month = Date1 - INTERVAL DAY(Date1) - 1 DAY;
+    WHILE i <= 31 DO
+        SET vSrc = CONCAT(vSrc, IF(i = 1, '', ' UNION ALL '), 'SELECT s.EmpID, @HT_month + INTERVAL ', i - 1, ' DAY AS WorkDate, s.MachineID, s.SeriesID, ',
+                          's.ItemID, s.StepID, s.UMID, s.Day', LPAD(i, 2, '0'), ' AS QtyUM FROM `z', REPLACE(OutputName, '`', ''), '_HT_tmpItemHori` s ',
+                          'WHERE IFNULL(s.Day', LPAD(i, 2, '0'), ', 0) <> 0');
+        SET i = i + 1;
+    END WHILE;
+    CALL HT_spItem_ImpLines('HT21', Date1, Date2, CreatorID, vSrc);
 END //
 
 -- ---------------------------------------------------------------- HT24/HT25 group sheets
@@ -438,9 +453,56 @@ BEGIN
     INSERT INTO HT_tblItemShift (SessionID, ShiftID) VALUES (SessionID, IFNULL(ShiftID, ''));
 END //
 
+-- HT24/HT25's group sheets from z<OutputName>_HT_tmpItemGroupItem (DepartID, WorkDate, MachineID, SeriesID, ItemID, StepID, UMID, QtyUM) and,
+-- where the workbook holds it, z<OutputName>_HT_tmpItemGroupEmp (DepartID, WorkDate, EmpID, WorkHour): a sheet a department and day (HT25: a
+-- department on Date2), with its staff. Lines naming a department, item, series or employee not on the lists, or a day outside Date1..Date2,
+-- come back and nothing is saved; else nothing comes back.
 CREATE PROCEDURE HT_spItemGroup_Imp(IN MenuID VARCHAR(10), IN Date1 DATE, IN Date2 DATE, IN CreatorID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
-    CALL HT_spItem_Imp(OutputName, 'HT_tmpItemGroupItem');
+    DECLARE vZ VARCHAR(200) DEFAULT CONCAT('z', REPLACE(OutputName, '`', ''), '_HT_tmpItemGroup');
+    SET @HT_month = IF(MenuID = 'HT25', Date2, NULL);
+    DROP TEMPORARY TABLE IF EXISTS HT_tmpItem;
+    SET @HT_sql = CONCAT('CREATE TEMPORARY TABLE HT_tmpItem AS SELECT CAST(IFNULL(s.DepartID, '''') AS CHAR(50)) AS DepartID, ',
+                         'CAST(IFNULL(@HT_month, s.WorkDate) AS DATE) AS WorkDate, CAST('''' AS CHAR(20)) AS EmpID, CAST(IFNULL(s.MachineID, '''') AS CHAR(50)) AS MachineID, ',
+                         'CAST(IFNULL(s.SeriesID, '''') AS CHAR(50)) AS SeriesID, CAST(IFNULL(s.ItemID, '''') AS CHAR(50)) AS ItemID, ',
+                         'CAST(IFNULL(s.StepID, '''') AS CHAR(50)) AS StepID, CAST(IFNULL(s.UMID, '''') AS CHAR(50)) AS UMID, CAST(IFNULL(s.QtyUM, 0) AS DECIMAL(18,4)) AS QtyUM, ',
+                         'CAST(NULL AS CHAR(20)) AS EmpRowID, CAST(0 AS DECIMAL(18,2)) AS WorkHour, CAST('''' AS CHAR(100)) AS Error FROM `', vZ, 'Item` s');
+    PREPARE HT_stmt FROM @HT_sql;
+    EXECUTE HT_stmt;
+    DEALLOCATE PREPARE HT_stmt;
+    IF EXISTS (SELECT 1 FROM information_schema.TABLES t WHERE t.TABLE_SCHEMA = DATABASE() AND t.TABLE_NAME = CONCAT(vZ, 'Emp')) THEN
+        SET @HT_sql = CONCAT('INSERT INTO HT_tmpItem (DepartID, WorkDate, EmpID, EmpRowID, WorkHour, Error) SELECT IFNULL(s.DepartID, ''''), ',
+                             'IFNULL(@HT_month, s.WorkDate), IFNULL(s.EmpID, ''''), IFNULL(e.EmpRowID, ''''), IFNULL(s.WorkHour, 0), ',
+                             'IF(e.EmpRowID IS NULL, N''Mã nhân viên chưa có'', '''') FROM `', vZ, 'Emp` s LEFT JOIN HR_tblEmpList e ON e.EmpID = s.EmpID');
+        PREPARE HT_stmt FROM @HT_sql;
+        EXECUTE HT_stmt;
+        DEALLOCATE PREPARE HT_stmt;
+    END IF;
+    UPDATE HT_tmpItem i
+       SET i.Error = CASE WHEN i.Error <> '' THEN i.Error
+                          WHEN NOT EXISTS (SELECT 1 FROM CL_tblObjectList x WHERE x.ObjectID = i.DepartID AND x.IsDepartment = 1) THEN N'Mã bộ phận chưa có'
+                          WHEN i.WorkDate IS NULL OR i.WorkDate NOT BETWEEN Date1 AND Date2 THEN N'Ngày ngoài khoảng nhập'
+                          WHEN i.EmpRowID IS NOT NULL THEN ''
+                          WHEN i.ItemID <> '' AND NOT EXISTS (SELECT 1 FROM CL_tblItemList x WHERE x.ItemID = i.ItemID) THEN N'Mã sản phẩm chưa có'
+                          WHEN i.SeriesID <> '' AND NOT EXISTS (SELECT 1 FROM CL_tblItemSeries x WHERE x.SeriesID = i.SeriesID) THEN N'Mã dòng sản phẩm chưa có'
+                          WHEN (i.ItemID = '') = (i.SeriesID = '') THEN N'Nhập dòng sản phẩm hoặc sản phẩm' ELSE '' END;
+    IF NOT EXISTS (SELECT 1 FROM HT_tmpItem i WHERE i.Error <> '') THEN
+        DROP TEMPORARY TABLE IF EXISTS HT_tmpImpSheet;
+        CREATE TEMPORARY TABLE HT_tmpImpSheet AS SELECT DISTINCT i.DepartID, i.WorkDate, CAST('' AS CHAR(20)) AS MRowID FROM HT_tmpItem i WHERE i.EmpRowID IS NULL;
+        UPDATE HT_tmpImpSheet h SET h.MRowID = LEFT(REPLACE(UUID(), '-', ''), 20);
+        INSERT INTO HT_tblItem (MRowID, MenuID, BranchID, DepartID, PeriodID, WorkDate, Memo1, CreatorID)
+        SELECT h.MRowID, MenuID, IFNULL((SELECT o.BranchID FROM CL_tblObjectDepart o WHERE o.ObjectID = h.DepartID), ''), h.DepartID, HT_fnPeriodID(h.WorkDate),
+               h.WorkDate, N'Nhập từ Excel', IFNULL(CreatorID, '') FROM HT_tmpImpSheet h;
+        INSERT INTO HT_tblItemDetail (MRowID, MachineID, SeriesID, ItemID, StepID, UMID, QtyUM)
+        SELECT h.MRowID, i.MachineID, i.SeriesID, i.ItemID, i.StepID, i.UMID, i.QtyUM
+          FROM HT_tmpItem i JOIN HT_tmpImpSheet h ON h.DepartID = i.DepartID AND h.WorkDate = i.WorkDate WHERE i.EmpRowID IS NULL;
+        INSERT INTO HT_tblItemEmp (MRowID, EmpRowID, WorkHour)
+        SELECT h.MRowID, i.EmpRowID, i.WorkHour FROM HT_tmpItem i JOIN HT_tmpImpSheet h ON h.DepartID = i.DepartID AND h.WorkDate = i.WorkDate
+         WHERE i.EmpRowID IS NOT NULL;
+        DROP TEMPORARY TABLE IF EXISTS HT_tmpImpSheet;
+    END IF;
+    SELECT i.DepartID, i.EmpID, i.WorkDate, i.SeriesID, i.ItemID, i.Error FROM HT_tmpItem i WHERE i.Error <> '' ORDER BY i.DepartID, i.WorkDate;
+    DROP TEMPORARY TABLE IF EXISTS HT_tmpItem;
 END //
 
 -- ---------------------------------------------------------------- HTP piece rates

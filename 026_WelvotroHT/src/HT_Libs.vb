@@ -61,7 +61,7 @@ Public Class HT_clsPeriodList
 		' On an empty list, a detached row is returned, so DataSave then sends that row's empty
 		' values.
 		If DataBind.Count <= 0 Then Return DataList.NewRow
-		Return DataList.Rows(DataBind.Position)
+		Return CType(DataBind.Current, DataRowView).Row
 	End Function
 	Public Function DataSave() As Boolean
 		Dim dr As DataRow = RowPosition()
