@@ -218,8 +218,7 @@ Public Class HTTests
 
     ' Reads the sheets already put as z<OutputName>_<sheet> tables through the screen's find-bar Excel import (HT_frmImport on this period),
     ' answering the workbook dialog and any list of refused lines with OK.
-    Private Shared Sub Import(code As String)
-        Dim screen = Session.Open(code)
+    Private Shared Sub Import(screen As Form)
         OnDialog(Of HT.HT_frmImport)(Sub(f)
                                          Using Session.Answer(DialogResult.OK)
                                              Session.Press(f, "btnPrint")
@@ -233,10 +232,11 @@ Public Class HTTests
     Public Sub TimeVertImport_MakesTheDepartmentsSheetAndNothingWhileALineIsWrong()
         Rows()
         Dim sheet = "`z" & JS_OutputName & "_HT_tmpTimeVert`", day = "'" & Day1.ToString("yyyy-MM-dd") & "'"
+        Dim screen = Session.Open("HTV")
         For Each wrong In {True, False}
             Exec("CREATE OR REPLACE TABLE " & sheet & " (EmpID VARCHAR(20), WorkDate DATE, ShiftID VARCHAR(20), WorkHour1 DECIMAL(18,2), WorkHour2 DECIMAL(18,2))")
             Exec("INSERT INTO " & sheet & " VALUES ('HTT1', " & day & ", 'HTT8', 8, 0), ('HTT2', " & day & ", 'HTT8', 6, 0)" & If(wrong, ", ('HTTX', " & day & ", 'HTT8', 8, 0)", ""))
-            Import("HTV")
+            Import(screen)
             Assert.Equal(If(wrong, "0", "1|HTTD|HTV|Nhập từ Excel|HTT1:8.00,HTT2:6.00"), CStr(Scalar("SELECT IFNULL(CONCAT(COUNT(DISTINCT h.MRowID), '|', MAX(h.DepartID), '|', MAX(h.MenuID), '|', " &
                 "MAX(h.Memo1), '|', GROUP_CONCAT(d.EmpRowID, ':', d.WorkHour1 ORDER BY d.EmpRowID)), '0') FROM HT_tblTime h JOIN HT_tblTimeDetail d ON d.MRowID = h.MRowID")))
         Next
@@ -251,10 +251,11 @@ Public Class HTTests
         Exec("INSERT IGNORE INTO CL_tblItemSeries (SeriesID, SeriesName1) VALUES ('HTTS', 'Dòng thử')")
         Dim z = "`z" & JS_OutputName & "_HT_tmpItem", days = String.Join(", ", Enumerable.Range(1, 31).Select(Function(i) "Day" & i.ToString("00") & " DECIMAL(18,2)"))
         Dim lines = "SELECT IFNULL(GROUP_CONCAT(h.MenuID, ':', d.EmpRowID, ':', DAY(IFNULL(d.WorkDate, h.WorkDate)), ':', d.QtyUM ORDER BY d.EmpRowID, d.WorkDate), '') FROM HT_tblItem h JOIN HT_tblItemDetail d ON d.MRowID = h.MRowID"
+        Dim screen = Session.Open("HT21")
         For Each wrong In {True, False}
             Exec("CREATE OR REPLACE TABLE " & z & "Hori` (EmpID VARCHAR(20), MachineID VARCHAR(20), SeriesID VARCHAR(20), ItemID VARCHAR(20), StepID VARCHAR(20), UMID VARCHAR(20), " & days & ")")
             Exec("INSERT INTO " & z & "Hori` (EmpID, SeriesID, Day01, Day03) VALUES ('HTT1', 'HTTS', 5, 7), ('HTT2', 'HTTS', 0, 2)" & If(wrong, ", ('HTT2', 'HTTX', 1, 0)", ""))
-            Import("HT21")
+            Import(screen)
             Assert.Equal(If(wrong, "", "HT21:HTT1:1:5.0000,HT21:HTT1:3:7.0000,HT21:HTT2:3:2.0000"), CStr(Scalar(lines)))
         Next
 
@@ -263,7 +264,7 @@ Public Class HTTests
         Exec("INSERT INTO " & z & "GroupItem` (DepartID, SeriesID, QtyUM) VALUES ('HTTD', 'HTTS', 100)")
         Exec("CREATE OR REPLACE TABLE " & z & "GroupEmp` (DepartID VARCHAR(20), WorkDate DATE, EmpID VARCHAR(20), WorkHour DECIMAL(18,2))")
         Exec("INSERT INTO " & z & "GroupEmp` (DepartID, EmpID, WorkHour) VALUES ('HTTD', 'HTT1', 100), ('HTTD', 'HTT2', 50)")
-        Import("HT25")
+        Import(Session.Open("HT25"))
         Exec("DROP TABLE " & z & "GroupEmp`")
         Assert.Equal("HT25:HTTD:" & JS_Date2(JS_CurrentDate).Day & ":100.0000|HTT1:100.00,HTT2:50.00", CStr(Scalar("SELECT CONCAT(h.MenuID, ':', h.DepartID, ':', DAY(h.WorkDate), ':', d.QtyUM, '|', " &
             "(SELECT GROUP_CONCAT(e.EmpRowID, ':', e.WorkHour ORDER BY e.EmpRowID) FROM HT_tblItemEmp e WHERE e.MRowID = h.MRowID)) FROM HT_tblItem h JOIN HT_tblItemDetail d ON d.MRowID = h.MRowID")))

@@ -158,12 +158,20 @@ BEGIN
      WHERE d.MRowID = IFNULL(MRowID, '') AND IFNULL(MRowID, '') <> '' ORDER BY e.EmpID;
 END //
 
--- The pieces of a sheet that AP_ImportExcel saved as z<OutputName>_<Name> (EmpID, WorkDate, MachineID, SeriesID, ItemID, StepID, UMID, QtyUM).
+-- The pieces of a sheet that AP_ImportExcel saved as z<OutputName>_<Name>: of EmpID, WorkDate, MachineID, SeriesID, ItemID, StepID, UMID, QtyUM,
+-- Price1..Price3, IsNoTime, IsNorm and Remark, the columns that the sheet holds; the others are blank.
 CREATE PROCEDURE HT_spItem_Imp(IN OutputName VARCHAR(100), IN Name VARCHAR(64))
 BEGIN
+    DECLARE vZ VARCHAR(200) DEFAULT CONCAT('z', REPLACE(OutputName, '`', ''), '_', Name);
+    SELECT GROUP_CONCAT(CONCAT(IF(c.COLUMN_NAME IS NULL, k.Blank, CONCAT('s.', k.Col)), ' AS ', k.Col) ORDER BY k.Pos SEPARATOR ', ') INTO @HT_cols
+      FROM (SELECT 1 AS Pos, 'EmpID' AS Col, '''''' AS Blank UNION ALL SELECT 2, 'WorkDate', 'CAST(NULL AS DATE)' UNION ALL SELECT 3, 'MachineID', ''''''
+            UNION ALL SELECT 4, 'SeriesID', '''''' UNION ALL SELECT 5, 'ItemID', '''''' UNION ALL SELECT 6, 'StepID', '''''' UNION ALL SELECT 7, 'UMID', ''''''
+            UNION ALL SELECT 8, 'QtyUM', '0' UNION ALL SELECT 9, 'Price1', '0' UNION ALL SELECT 10, 'Price2', '0' UNION ALL SELECT 11, 'Price3', '0'
+            UNION ALL SELECT 12, 'IsNoTime', 'FALSE' UNION ALL SELECT 13, 'IsNorm', 'FALSE' UNION ALL SELECT 14, 'Remark', '''''') k
+      LEFT JOIN information_schema.COLUMNS c ON c.TABLE_SCHEMA = DATABASE() AND c.TABLE_NAME = vZ AND c.COLUMN_NAME = k.Col;
     DROP TEMPORARY TABLE IF EXISTS HT_tmpItem;
-    SET @HT_sql = CONCAT('CREATE TEMPORARY TABLE HT_tmpItem AS SELECT 0 AS RowID, IFNULL(e.EmpRowID, '''') AS EmpRowID, s.* FROM `z', REPLACE(OutputName, '`', ''),
-                         '_', Name, '` s LEFT JOIN HR_tblEmpList e ON e.EmpID = s.EmpID');
+    SET @HT_sql = CONCAT('CREATE TEMPORARY TABLE HT_tmpItem AS SELECT 0 AS RowID, IFNULL(e.EmpRowID, '''') AS EmpRowID, s.* FROM (SELECT ', @HT_cols,
+                         ' FROM `', vZ, '` s) s LEFT JOIN HR_tblEmpList e ON e.EmpID = s.EmpID');
     PREPARE HT_stmt FROM @HT_sql;
     EXECUTE HT_stmt;
     DEALLOCATE PREPARE HT_stmt;
