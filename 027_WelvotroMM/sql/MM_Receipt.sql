@@ -160,7 +160,7 @@ BEGIN
     SELECT q.*, IFNULL(c.ItemName1, '') AS ItemName1, IFNULL(c.UMID1, '') AS UMID1, IFNULL(c.UMID2, '') AS UMID2, IFNULL(c.UMID3, '') AS UMID3,
            IFNULL(c.iDecUM1, 0) AS iDecUM1, IFNULL(c.iDecUM2, 0) AS iDecUM2, IFNULL(c.Factor1, 1) AS Factor1, IFNULL(c.Factor3, 0) AS Factor3,
            IFNULL(c.IsColor, 0) AS IsColor, IFNULL(c.IsSize, 0) AS IsSize, IFNULL(o.OrderID, '') AS MOID, IFNULL(l.LotNo, '') AS LotNo,
-           0 AS iLocked, '' AS CellHint
+           SUBSTRING_INDEX(q.ViewF3ID, '|', 1) AS FItemID, 0 AS iLocked, '' AS CellHint
       FROM (SELECT m.RowID, m.MRowID, m.SOMRowID, m.MPMRowID, m.MOMRowID, m.SODRowID, m.MItemID, m.MColorID, m.MSizeID, m.AbcID, m.LotID,
                    m.QtyUM1, m.QtyUM2, m.QtyUM3, m.CostUM1, m.CostUM2, m.CostAmt, m.StoreID, m.LocalID, m.IvmAcctID, m.OffAcctID, m.ProjID,
                    m.JobID, m.CostID, m.IsWrap, m.Remark1, m.Remark2, m.ViewF3ID, m.iRow

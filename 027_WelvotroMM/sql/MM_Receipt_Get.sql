@@ -1,5 +1,6 @@
 -- A product receipt's lines taken from its orders (MF from production orders, OM's OF/OT from outsourcing ones: MM_clsProduct,
--- MM_frmProductGMO): what each product line of an order still has to receive, its quantity less the other receipts' (not MRowID).
+-- MM_frmProductGMO): what each product line of an order still has to receive, its quantity less the other receipts' (not MRowID),
+-- in the order line's unit and at its price.
 
 DELIMITER //
 
@@ -12,6 +13,7 @@ BEGIN
     CREATE TEMPORARY TABLE MM_tmpGetMO AS
     SELECT o.OrderID AS MOID, o.OrderDate, o.TransID AS TransMO, f.MRowID AS MOMRowID, f.SOMRowID, f.MPMRowID, f.SODRowID, f.StoreID,
            f.FItemID, f.FColorID, f.FSizeID, f.FItemID AS ItemID, f.FColorID AS ColorID, f.FSizeID AS SizeID, f.QtyUM1 AS QtyUM1MO,
+           f.UMID, f.QtyUM AS QtyUMMO, f.CostOM,
            (SELECT IFNULL(SUM(p.QtyUM1), 0) FROM MM_tblProductF p WHERE p.MOMRowID = f.MRowID AND p.FItemID = f.FItemID AND p.FColorID = f.FColorID
                AND p.FSizeID = f.FSizeID AND p.IsScrap = 0 AND p.MRowID <> IFNULL(MRowID, '')) AS QtyUM1MF,
            IF(f.ViewF3ID = '', CONCAT(f.FItemID, '|', f.FColorID, '|', f.FSizeID), f.ViewF3ID) AS ViewF3ID, f.iRow
@@ -27,10 +29,11 @@ BEGIN
     ELSE
         DELETE t FROM MM_tmpProductF t WHERE t.SessionID = SessionID;
         INSERT INTO MM_tmpProductF (SessionID, RowID, MRowID, SOMRowID, MPMRowID, MOMRowID, SODRowID, FItemID, FColorID, FSizeID, QtyUM1,
-               QtyUM2, StoreID, IvmAcctID, ViewF3ID, iRow)
+               QtyUM2, UMID, QtyUM, CostOM, StoreID, IvmAcctID, ViewF3ID, iRow)
         SELECT SessionID, LEFT(REPLACE(UUID(), '-', ''), 20), '', g.SOMRowID, g.MPMRowID, g.MOMRowID, g.SODRowID, g.FItemID, g.FColorID,
                g.FSizeID, IFNULL(z.QtyUM1, g.QtyUM1MO - g.QtyUM1MF),
-               CAST(IFNULL(z.QtyUM1, g.QtyUM1MO - g.QtyUM1MF) * IFNULL(NULLIF(c.Factor1, 0), 1) AS DECIMAL(18,4)),
+               CAST(IFNULL(z.QtyUM1, g.QtyUM1MO - g.QtyUM1MF) * IFNULL(NULLIF(c.Factor1, 0), 1) AS DECIMAL(18,4)), g.UMID,
+               CAST(IFNULL(z.QtyUM1, g.QtyUM1MO - g.QtyUM1MF) * IF(g.QtyUM1MO = 0, 1, g.QtyUMMO / g.QtyUM1MO) AS DECIMAL(18,4)), g.CostOM,
                IF(g.StoreID = '', IFNULL(c.StoreID, ''), g.StoreID), IFNULL(c.IvmAcctID, ''), g.ViewF3ID,
                ROW_NUMBER() OVER (ORDER BY g.MOID, g.iRow)
           FROM MM_tmpGetMO g LEFT JOIN CL_tblItemList c ON c.ItemID = g.FItemID

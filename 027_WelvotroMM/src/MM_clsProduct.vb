@@ -118,6 +118,7 @@ Public Class MM_clsProduct
             .Item("MRowID") = ""
             .Item("DocumentID") = ""
             .Item("DocumentDate") = JS_CurrentDate
+            .Item("EntryTime") = JS_CurrentDate
             .Item("DebtDate") = JS_CurrentDate
             .Item("Memo1") = ""
             .Item("Memo2") = ""
