@@ -1,7 +1,7 @@
-Imports DevExpress.XtraGrid.Views.Grid
+﻿Imports DevExpress.XtraGrid.Views.Grid
 
 ' PM's screens opened from the menu: the purchase receipt (PI) and return (PT) saved with their lines and reopened, their stock
-' lines, the invoice (PV) that bills a receipt's lines, and the report screens' layouts.
+' lines, the invoice (PV) that bills a receipt's lines, the order (PO) and request (PR) saved and reopened, and the report screens' layouts.
 <Collection("Program")>
 Public Class PMTests
     Private Const Vendor = "T9MV", Item = "T9MI", Store = "T9MK"
@@ -31,7 +31,7 @@ Public Class PMTests
     ' A vendor (also the staff), an item with its store and unit, the accounts the receipt's header asks for; the vendor's receipts
     ' cleared.
     Private Shared Sub Clear()
-        Exec("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, IsVendor, IsEmployee) VALUES ('" & Vendor & "', 'Nhà cung cấp thử', 1, 1)")
+        Exec("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, IsVendor, IsEmployee, IsDepartment) VALUES ('" & Vendor & "', 'Nhà cung cấp thử', 1, 1, 1)")
         Exec("INSERT IGNORE INTO CL_tblStoreList (StoreID, StoreName1, BranchID, iStore) VALUES ('" & Store & "', 'Kho mua thử', '" & JS_BranchID & "', 1)")
         Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1, UMID, UMID1, Factor, Factor1, Factor3, iItem, StoreID) VALUES ('" & Item & "', 'Hàng nhập thử', 'KG', 'KG', 1, 1, 1, 1, '" & Store & "')")
         Exec("INSERT IGNORE INTO CL_tblVatList (VatID, VatName1, VatPer, IsOutput) VALUES ('T9M10', 'Thuế vào 10%', 10, 0)")
@@ -238,5 +238,44 @@ Public Class PMTests
             RemoveHandler Application.ThreadException, handler
         End Try
         Assert.Null(failed)
+    End Sub
+    ' The screen (PO or PR) in add with the header boxes and its first line's cells entered as the user enters them ("name=value": a
+    ' box, or a cell of the item grid), then saved with every message answered.
+    Private Shared Function SavedEntry(code As String, ParamArray values As String()) As Form
+        Dim screen = Session.Open(code)
+        Session.Press(screen, "btnAdd")
+        Dim lines = Session.Find(Of GridView)(screen, "dgbItem")
+        If lines.RowCount = 0 Then GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(screen, {New KeyEventArgs(Keys.F8)})
+        For Each value In values.Select(Function(v) v.Split("="c))
+            If Char.IsLower(value(0)(0)) Then Session.Enter(screen, value(0), value(1)) Else lines.SetRowCellValue(0, value(0), value(1))
+        Next
+        Using Session.Answer(DialogResult.Cancel)
+            Session.Press(screen, "btnSave")
+        End Using
+        Return screen
+    End Function
+
+    ' An order entered on its screen saves with its line and reopens in the list.
+    <Fact>
+    Public Sub Order_SavesItsLineAndReopens()
+        Clear()
+        Exec("DELETE i, o FROM PM_tblOrder o LEFT JOIN PM_tblOrderItem i ON i.MRowID = o.MRowID WHERE o.ObjectID = '" & Vendor & "'")
+        SavedEntry("PO", "slkObjectID=" & Vendor, "slkDebtObjID=" & Vendor, "slkStaffID=" & Vendor, "cmbPaymentID=T9MT", "txtMemo1=Đặt thử",
+                   "ItemID=" & Item, "StoreID=" & Store, "UMID=KG", "VatID=T9M10", "QtyUM=4", "CostUM=15000")
+        Assert.Equal({"4 60000"}, Rows("SELECT CONCAT(CAST(i.QtyUM AS UNSIGNED), ' ', CAST(i.BaseAmtBefVat AS UNSIGNED)) FROM PM_tblOrderItem i JOIN PM_tblOrder o ON o.MRowID = i.MRowID WHERE o.ObjectID = '" & Vendor & "'"))
+        Dim list = Session.Find(Of GridView)(Session.Open("PO"), "dgvList")
+        Assert.Contains(Vendor, Enumerable.Range(0, list.RowCount).Select(Function(n) CStr(list.GetRowCellValue(n, "ObjectID"))))
+    End Sub
+    ' A request entered on its screen saves its line under the next number and reopens in the list.
+    <Fact>
+    Public Sub Request_SavesItsLineAndReopens()
+        Clear()
+        Exec("DELETE i, r FROM PM_tblRequest r LEFT JOIN PM_tblRequestItem i ON i.MRowID = r.MRowID WHERE r.StaffID = '" & Vendor & "'")
+        SavedEntry("PR", "slkDepartID=" & Vendor, "slkStaffID=" & Vendor, "slkDevRequirer=ADMIN", "txtMemo1=Yêu cầu thử", "txtRequestID=T9MPR1",
+                   "ItemID=" & Item, "StoreID=" & Store, "DevDate=" & Today.ToString("s"), "QtyUM1=7")
+        Dim saved = Rows("SELECT CONCAT(r.MRowID, ' ', CAST(i.QtyUM1 AS UNSIGNED)) FROM PM_tblRequestItem i JOIN PM_tblRequest r ON r.MRowID = i.MRowID WHERE r.StaffID = '" & Vendor & "'")
+        Assert.Equal("7", saved.Single().Split(" "c)(1))
+        Dim list = Session.Find(Of GridView)(Session.Open("PR"), "dgvList")
+        Assert.Contains(saved(0).Split(" "c)(0), Enumerable.Range(0, list.RowCount).Select(Function(n) CStr(list.GetRowCellValue(n, "MRowID"))))
     End Sub
 End Class

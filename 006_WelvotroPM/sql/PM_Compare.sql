@@ -169,7 +169,7 @@ BEGIN
 END //
 
 -- IsLoad 0: the lines of the requests picked under SessionID (CZ_tblSelectedList) for choosing; 1: the chosen lines (CZ_tblItemList.dRowID)
--- as new comparison lines.
+-- as new comparison lines, or those of the request whose number is typed (PM_frmCompare's btnPRID passes it as SessionID).
 CREATE PROCEDURE PM_spCompareItem_GPR(IN SessionID VARCHAR(20), IN IsLoad BOOLEAN)
 BEGIN
     SELECT d.MRowID AS PRMRowID, d.RowID AS PRDRowID, r.RequestID AS PRID, r.RequestDate AS PRDate, d.ItemID, c.ItemName1, d.ColorID,
@@ -181,6 +181,7 @@ BEGIN
       LEFT JOIN CL_tblItemList c ON c.ItemID = d.ItemID
      WHERE (NOT IFNULL(IsLoad, 0) AND EXISTS (SELECT 1 FROM CZ_tblSelectedList s WHERE s.SessionID = SessionID AND s.MRowID = d.MRowID))
         OR (IFNULL(IsLoad, 0) AND EXISTS (SELECT 1 FROM CZ_tblItemList z WHERE z.SessionID = SessionID AND z.dRowID = d.RowID))
+        OR (IFNULL(IsLoad, 0) AND r.RequestID = SessionID)
      ORDER BY r.RequestID, d.iRow;
 END //
 

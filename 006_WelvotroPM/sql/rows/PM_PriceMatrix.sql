@@ -1,6 +1,9 @@
 -- Grid layouts of the price list (PP, PM_frmPriceMatrix: its list PP and lines PPI) and of the price comparison (PC,
 -- PM_frmCompare: its list PC and lines PCI, banded), as PM_spPriceMatrix_Find/PM_spPriceMatrixItem_Load and PM_spCompare_Find/
--- PM_spCompareItem_Load return them; lookups (10) and combos (6) where the screens load a CL list.
+-- PM_spCompareItem_Load return them; lookups (10) and combos (6) where the screens load a CL list. The comparison's transaction and
+-- document map.
+INSERT IGNORE INTO AD_tblTransList (TransID, TransName1, ModuleID, iRow) SELECT l.MenuID, l.MenuName1, l.ModuleID, l.iRow FROM AD_tblMenuList l WHERE l.MenuID = 'PC';
+INSERT INTO AP_tblEntryMap (TransID, TblName, IDName, DateName) VALUES ('PC', 'PM_tblCompare', 'EntryID', 'EntryDate');
 INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly, IsCount, IsFilterRow, IsGroupPanel, IsShowFooter) VALUES
 ('PP', N'Bảng giá hàng mua', 1, 0, 1, 0, 0), ('PPI', N'Bảng giá hàng mua: mặt hàng', 0, 0, 0, 0, 0),
 ('PC', N'So sánh chọn giá', 1, 0, 1, 0, 0), ('PCI', N'So sánh chọn giá: mặt hàng', 0, 0, 0, 0, 1);
@@ -54,4 +57,5 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('PCI', 'Remark', 'Remark', N'Ghi chú', 90, 4, 0, '', 19, 0, 1, 1);
 INSERT INTO AP_tblFindBar (FindID, DataFind, DataField, DataType, DataCaption1, DataCaption2, DataFunc, iRow) VALUES
 ('PP', 'Q.MatrixID', 'Q.MatrixID', 4, N'Số bảng giá', 'Number', 'Like', 1), ('PP', 'Q.ObjectID', 'Q.ObjectID', 4, N'Nhà cung cấp', 'Vendor', 'Like', 2),
-('PC', 'P.EntryID', 'P.EntryID', 4, N'Số phiếu', 'Number', 'Like', 1), ('PC', 'P.StaffID', 'P.StaffID', 4, N'Nhân viên', 'Staff', 'Like', 2);
+('PC', 'P.EntryID', 'P.EntryID', 4, N'Số phiếu', 'Number', 'Like', 1), ('PC', 'P.StaffID', 'P.StaffID', 4, N'Nhân viên', 'Staff', 'Like', 2),
+('PC', 'P.iClosed', 'iClosed', 1, N'Đã đóng', 'Closed', '=', 3);
