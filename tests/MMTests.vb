@@ -190,7 +190,7 @@ Public Class MMTests
                                    Catch ex As Exception
                                        failed = ex
                                    End Try
-                                   f.DialogResult = DialogResult.Cancel
+                                   If f.DialogResult = DialogResult.None Then f.DialogResult = DialogResult.Cancel
                                End Sub
         timer.Start()
         open()
@@ -410,5 +410,43 @@ Public Class MMTests
             Session.Press(screen, "btnAP")
         End Using
         Assert.Equal({"3", "3"}, Rows("SELECT iApp FROM MM_tblNorm WHERE FItemID = '" & Product & "'"))
+    End Sub
+
+    ' MP's detailed plan: a first level takes the plan's 4 products, their norm asks 4 x 2.5 x 1.1 = 11 of the material; with 3 in
+    ' stock the rest (8) is bought; the level saves, comes back on edit and is locked once a second level inherits it.
+    <Fact>
+    Public Sub MasterPlan_DetailedLevelTakesTheNormsMaterialsLessStockAndComesBack()
+        Norm()
+        Exec("DELETE FROM MM_tblMasterPitem WHERE MRowID = 'T38P7'") : Exec("DELETE FROM MM_tblMasterP WHERE MRowID = 'T38P7'")
+        Exec("DELETE FROM IM_tblEntryItem WHERE RowID = 'T38I7'")
+        Exec("INSERT INTO IM_tblEntryItem (RowID, MRowID, ItemID, QtyUM1, IsInput) SELECT 'T38I7', 'T38I7', '" & Material & "', 3 - IM_fnQtyBal('" & Material & "', '', '', '', '', 1), 1")
+        Exec("REPLACE INTO MM_tblMaster (MRowID, MasterID, MasterDate, BranchID) VALUES ('T38P7', 'T38P-7', CURDATE(), '" & JS_BranchID & "')")
+        Exec("REPLACE INTO MM_tblMasterR (RowID, MRowID, ItemID, QtyUM1, DevDate, iRow) VALUES ('T38R7', 'T38P7', '" & Product & "', 4, CURDATE(), 1)")
+        Dim screen = Session.Open("MP")
+        Dim list = Session.Find(Of GridView)(screen, "dgvList")
+        list.FocusedRowHandle = Enumerable.Range(0, list.RowCount).Single(Function(i) CStr(list.GetRowCellValue(i, "MRowID")) = "T38P7")
+        Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabList")
+        tabs.SelectedTabPageIndex = 1
+        Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabDetail").SelectedTabPage = Session.Find(Of DevExpress.XtraTab.XtraTabPage)(screen, "pageP")
+        Application.DoEvents()
+        OnDialog(Of MM.MM_frmMasterItem)(Sub() Session.Press(screen, "btnAdd"),
+                                         Sub(f)
+                                             Session.Press(f, "btnRQ")
+                                             Session.Press(f, "btnMP")
+                                             Session.Press(f, "btnIV")
+                                             Dim r = Session.Find(Of GridView)(f, "dgvMP").GetDataRow(0)
+                                             Assert.Equal("T38M 11 3 8", String.Join(" ", r("ItemID"), CDec(r("QtyRQUM1")).ToString("0"), CDec(r("QtyBAUM1")).ToString("0"), CDec(r("QtyPRUM1")).ToString("0")))
+                                             Session.Press(f, "btnSave")
+                                         End Sub)
+        Dim tree = CType(Member(Member(screen, "List"), "TreeBind"), BindingSource)
+        Assert.Equal(1, tree.Count)
+        OnDialog(Of MM.MM_frmMasterItem)(Sub() Session.Press(screen, "btnEdit"),
+                                         Sub(f) Assert.Equal("T38M 8", String.Join(" ", Session.Find(Of GridView)(f, "dgvMP").GetDataRow(0)("ItemID"),
+                                                                CDec(Session.Find(Of GridView)(f, "dgvMP").GetDataRow(0)("QtyPRUM1")).ToString("0"))))
+        Exec("INSERT INTO MM_tblMasterP (RowID, PRowID, MRowID, iTree) SELECT 'T38C7', p.RowID, p.MRowID, 2 FROM MM_tblMasterP p WHERE p.MRowID = 'T38P7'")
+        Exec("CALL MM_spMasterP_Save('T38C7', (SELECT p.RowID FROM MM_tblMasterP p WHERE p.MRowID = 'T38P7' AND p.iTree = 1), 'T38P7', '', '', 2, 2, '', 'none')")
+        Assert.Equal({"1|1", "0|2"}, Rows("SELECT CONCAT(iLocked, '|', iTree) FROM MM_tblMasterP WHERE MRowID = 'T38P7' ORDER BY iTree"))
+        Exec("CALL MM_spMasterP_Del('T38C7')")
+        Assert.Equal({"0|1"}, Rows("SELECT CONCAT(iLocked, '|', iTree) FROM MM_tblMasterP WHERE MRowID = 'T38P7'"))
     End Sub
 End Class

@@ -91,3 +91,19 @@ INSERT INTO AP_tblFindBar (FindID, DataFind, DataField, DataType, DataCaption1, 
 INSERT INTO AP_tblGridMenu (GridID, MenuID, LangID, MenuText, iRow, IsGroup) VALUES
 ('MN', 'MNS', 'VN', N'Kiểm tra định mức', 1, 0), ('MN', 'MNO', 'VN', N'Mở định mức', 2, 0),
 ('MN', 'MNS', 'EG', 'Check norms', 1, 0), ('MN', 'MNO', 'EG', 'Open norm', 2, 0);
+-- The detailed plan's dialog (MPI): a level's requirement (R) and its item lines (P).
+INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly, IsCount, IsFilterRow, IsGroupPanel, IsShowFooter) VALUES
+('MPIR', N'Hoạch định chi tiết: nhu cầu', 0, 0, 0, 0, 1), ('MPIP', N'Hoạch định chi tiết: nguyên liệu', 0, 0, 0, 0, 1);
+INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex, ColBand, IsSum, IsAllowEdit, IsVisible) VALUES
+('MPIR', 'ItemID', 'ItemID', N'Mã hàng', 100, 4, 0, '', 0, 0, 0, 0, 1), ('MPIR', 'ItemName1', 'ItemName1', N'Tên hàng', 200, 4, 0, '', 1, 0, 0, 0, 1),
+('MPIR', 'ColorID', 'ColorID', N'Màu', 60, 4, 0, '', 2, 0, 0, 0, 1), ('MPIR', 'SizeID', 'SizeID', N'Cỡ', 60, 4, 0, '', 3, 0, 0, 0, 1),
+('MPIR', 'VerID', 'VerID', N'Phiên bản', 60, 4, 0, '', 4, 0, 0, 0, 1), ('MPIR', 'UMID1', 'UMID1', N'ĐVT 1', 50, 4, 0, '', 5, 0, 0, 0, 1),
+('MPIR', 'QtyUM1', 'QtyUM1', N'Số lượng', 90, 2, 0, 'N2', 6, 0, 1, 0, 1), ('MPIR', 'DevDate', 'DevDate', N'Thời hạn', 80, 3, 0, '', 7, 0, 0, 0, 1),
+('MPIR', 'SOID', 'SOID', N'Đơn hàng', 90, 4, 0, '', 8, 0, 0, 0, 1),
+('MPIP', 'ItemID', 'ItemID', N'Mã hàng', 100, 4, 6, '', 0, 0, 0, 1, 1), ('MPIP', 'ItemName1', 'ItemName1', N'Tên hàng', 200, 4, 0, '', 1, 0, 0, 0, 1),
+('MPIP', 'ColorID', 'ColorID', N'Màu', 60, 4, 6, '', 2, 0, 0, 1, 1), ('MPIP', 'SizeID', 'SizeID', N'Cỡ', 60, 4, 6, '', 3, 0, 0, 1, 1),
+('MPIP', 'VerID', 'VerID', N'Phiên bản', 60, 4, 6, '', 4, 0, 0, 1, 1), ('MPIP', 'UMID1', 'UMID1', N'ĐVT 1', 50, 4, 0, '', 5, 0, 0, 0, 1),
+('MPIP', 'QtyRQUM1', 'QtyRQUM1', N'Nhu cầu', 90, 2, 2, 'N2', 6, 0, 1, 1, 1), ('MPIP', 'QtyBAUM1', 'QtyBAUM1', N'Lấy tồn', 90, 2, 2, 'N2', 7, 0, 1, 1, 1),
+('MPIP', 'QtyPRUM1', 'QtyPRUM1', N'Mua', 90, 2, 2, 'N2', 8, 0, 1, 1, 1), ('MPIP', 'QtyMRUM1', 'QtyMRUM1', N'Sản xuất', 90, 2, 2, 'N2', 9, 0, 1, 1, 1),
+('MPIP', 'QtyORUM1', 'QtyORUM1', N'Gia công', 90, 2, 2, 'N2', 10, 0, 1, 1, 1), ('MPIP', 'DevDate2', 'DevDate2', N'Thời hạn', 80, 3, 3, '', 11, 0, 0, 1, 1),
+('MPIP', 'Remark1', 'Remark1', N'Ghi chú', 200, 4, 0, '', 12, 0, 0, 1, 1);
