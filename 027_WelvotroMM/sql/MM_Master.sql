@@ -174,7 +174,8 @@ BEGIN
 END //
 
 -- The sales order lines an MP loads (IsLoad): those of the order numbered SessionID (typed in the tools), else those picked under
--- SessionID (CZ_tblItemList: SODRowID, QtyUM1), each for what the other plans don't hold of it yet; as the plan's product lines.
+-- SessionID (CZ_tblItemList: SODRowID, QtyUM1); without IsLoad (the picker's lines page) those of the orders picked under SessionID
+-- (CZ_tblSelectedList); each for what the other plans don't hold of it yet; as the plan's product lines.
 CREATE PROCEDURE MM_spMasterR_GSO(IN SessionID VARCHAR(20), IN IsLoad BOOLEAN)
 BEGIN
     SELECT '' AS RowID, '' AS MRowID, s.MRowID AS SOMRowID, '' AS SMMRowID, s.RowID AS SODRowID, '' AS VerID, s.ItemID,
@@ -184,12 +185,15 @@ BEGIN
            '' AS Remark1, '' AS Remark2, ROW_NUMBER() OVER (ORDER BY s.ItemID, s.RowID) AS iRow,
            MM_fnNormApp(s.ItemID, s.ColorID, s.SizeID, '') AS iApp, CONCAT(s.ItemID, '|', s.ColorID, '|', s.SizeID) AS ViewI3ID
       FROM (SELECT d.RowID AS SODRowID, d.QtyUM1 - (SELECT IFNULL(SUM(r.QtyUM1), 0) FROM MM_tblMasterR r WHERE r.SODRowID = d.RowID) AS QtyUM1
-              FROM SM_tblOrderItem d JOIN SM_tblOrder h ON h.MRowID = d.MRowID WHERE h.OrderID = SessionID
+              FROM SM_tblOrderItem d JOIN SM_tblOrder h ON h.MRowID = d.MRowID WHERE IFNULL(IsLoad, 1) AND h.OrderID = SessionID
             UNION ALL
-            SELECT z.SODRowID, z.QtyUM1 FROM CZ_tblItemList z WHERE z.SessionID = SessionID AND z.SODRowID <> '') q
+            SELECT z.SODRowID, z.QtyUM1 FROM CZ_tblItemList z WHERE IFNULL(IsLoad, 1) AND z.SessionID = SessionID AND z.SODRowID <> ''
+            UNION ALL
+            SELECT d.RowID, d.QtyUM1 - (SELECT IFNULL(SUM(r.QtyUM1), 0) FROM MM_tblMasterR r WHERE r.SODRowID = d.RowID)
+              FROM SM_tblOrderItem d JOIN CZ_tblSelectedList l ON l.MRowID = d.MRowID AND l.SessionID = SessionID WHERE NOT IFNULL(IsLoad, 1)) q
       JOIN SM_tblOrderItem s ON s.RowID = q.SODRowID JOIN SM_tblOrder o ON o.MRowID = s.MRowID
       LEFT JOIN CL_tblItemList c ON c.ItemID = s.ItemID
-     WHERE IFNULL(IsLoad, 1) AND q.QtyUM1 > 0;
+     WHERE q.QtyUM1 > 0;
 END //
 
 -- The staged lines (SessionID) that take more of a sales order line than it has left: its quantity less what the other plans

@@ -153,3 +153,76 @@ BEGIN
 END //
 
 DELIMITER ;
+
+DELIMITER //
+
+-- MP's schedule page: each product line of plan MRowID from the plan's date to its due date, its quantity spread over those days
+-- (one column a day named yyyyMMdd, from the first line's start to the last line's end: Date1, Date2).
+CREATE PROCEDURE MM_spMaster_Gantt1(IN MRowID VARCHAR(20), IN OutputName VARCHAR(100))
+BEGIN
+    DECLARE vDate1, vDate2 DATE;
+    DROP TEMPORARY TABLE IF EXISTS MM_tmpGantt;
+    CREATE TEMPORARY TABLE MM_tmpGantt AS
+    SELECT r.SOMRowID, IFNULL(o.OrderID, '') AS SOID, CONCAT(r.ItemID, '|', r.ColorID, '|', r.SizeID) AS ViewI3ID, r.ItemID,
+           IFNULL(c.ItemName1, '') AS ItemName1, r.ColorID, r.SizeID, IFNULL(c.UMID1, '') AS UMID1, DATE(h.MasterDate) AS DevDate1,
+           DATE(GREATEST(IFNULL(MAX(r.DevDate), h.MasterDate), h.MasterDate)) AS DevDate2, SUM(r.QtyUM1) AS QtyUM1, FALSE AS IsMacSche
+      FROM MM_tblMasterR r JOIN MM_tblMaster h ON h.MRowID = r.MRowID LEFT JOIN SM_tblOrder o ON o.MRowID = r.SOMRowID
+      LEFT JOIN CL_tblItemList c ON c.ItemID = r.ItemID
+     WHERE r.MRowID = MRowID
+     GROUP BY r.SOMRowID, o.OrderID, r.ItemID, c.ItemName1, r.ColorID, r.SizeID, c.UMID1, h.MasterDate;
+    SELECT MIN(g.DevDate1), LEAST(MAX(g.DevDate2), MIN(g.DevDate1) + INTERVAL 365 DAY) INTO vDate1, vDate2 FROM MM_tmpGantt g;
+    SET SESSION group_concat_max_len = 1000000;
+    SET @MM_days = '';
+    IF vDate1 IS NOT NULL THEN
+        WITH RECURSIVE d (D) AS (SELECT vDate1 UNION ALL SELECT d.D + INTERVAL 1 DAY FROM d WHERE d.D < vDate2)
+        SELECT GROUP_CONCAT(CONCAT(', CASE WHEN ''', d.D, ''' BETWEEN g.DevDate1 AND g.DevDate2 THEN g.QtyUM1 / (DATEDIFF(g.DevDate2, g.DevDate1) + 1) ',
+               'ELSE 0 END AS `', DATE_FORMAT(d.D, '%Y%m%d'), '`') ORDER BY d.D SEPARATOR '') INTO @MM_days FROM d;
+    END IF;
+    SET @MM_sql = CONCAT('SELECT g.SOMRowID, g.SOID, g.ViewI3ID, g.ItemID, g.ItemName1, g.ColorID, g.SizeID, g.UMID1, g.DevDate1, g.DevDate2, ',
+        'g.QtyUM1, DATEDIFF(g.DevDate2, g.DevDate1) + 1 AS WorkDay, g.IsMacSche, CAST(? AS DATE) AS Date1, CAST(? AS DATE) AS Date2',
+        @MM_days, ' FROM MM_tmpGantt g ORDER BY g.SOID, g.ItemID, g.ColorID, g.SizeID');
+    SET @MM_d1 = vDate1, @MM_d2 = vDate2;
+    PREPARE MM_stmt FROM @MM_sql;
+    EXECUTE MM_stmt USING @MM_d1, @MM_d2;
+    DEALLOCATE PREPARE MM_stmt;
+END //
+
+-- A product line's new due date, set on the schedule page (the plan's lines of that sales order and item|colour|size).
+CREATE PROCEDURE MM_spMaster_Gantt2(IN MRowID VARCHAR(20), IN SOMRowID VARCHAR(20), IN ViewI3ID VARCHAR(160), IN DevDate DATETIME)
+BEGIN
+    UPDATE MM_tblMasterR r SET r.DevDate = DevDate
+     WHERE r.MRowID = MRowID AND r.SOMRowID = IFNULL(SOMRowID, '') AND CONCAT(r.ItemID, '|', r.ColorID, '|', r.SizeID) = ViewI3ID;
+END //
+
+DELIMITER ;
+
+DELIMITER //
+
+-- The sales plans' lines an MP loads (IsLoad): those of the sales plan numbered SessionID, else those picked under SessionID
+-- (CZ_tblItemList: dRowID, QtyUM1); without IsLoad (the picker's lines page) those of the sales plans picked under SessionID
+-- (CZ_tblSelectedList); each for what the plans don't hold of it yet; as the plan's product lines (mRowID, dRowID: the sales plan
+-- and its line, for the picker).
+CREATE PROCEDURE MM_spMasterR_GSM(IN SessionID VARCHAR(20), IN IsLoad BOOLEAN)
+BEGIN
+    SELECT '' AS RowID, '' AS MRowID, s.SOMRowID, m.MRowID AS SMMRowID, s.SODRowID, '' AS VerID, d.ItemID, IFNULL(c.ItemName1, '') AS ItemName1,
+           d.ColorID, d.SizeID, IFNULL(c.UMID1, '') AS UMID1, IFNULL(c.UMID2, '') AS UMID2, c.iDecUM1, c.iDecUM2, c.IsColor, c.IsSize,
+           c.Factor1, c.iItem, 0.0 AS MarginPer, q.QtyUM1, CAST(q.QtyUM1 * IFNULL(NULLIF(c.Factor1, 0), 1) AS DECIMAL(18,4)) AS QtyUM2,
+           IFNULL(s.DevDate, d.DevDate) AS DevDate, d.DevDate AS DevDateSO, IFNULL(o.OrderID, '') AS SOID, m.MasterID, m.MasterID AS SMID,
+           '' AS Remark1, '' AS Remark2, ROW_NUMBER() OVER (ORDER BY m.MasterID, s.iRow) AS iRow,
+           MM_fnNormApp(d.ItemID, d.ColorID, d.SizeID, '') AS iApp, CONCAT(d.ItemID, '|', d.ColorID, '|', d.SizeID) AS ViewI3ID,
+           m.MRowID AS mRowID, s.RowID AS dRowID
+      FROM (SELECT x.RowID AS dRowID, x.QtyUM1 - (SELECT IFNULL(SUM(r.QtyUM1), 0) FROM MM_tblMasterR r
+                                                   WHERE r.SMMRowID = x.MRowID AND r.SODRowID = x.SODRowID) AS QtyUM1
+              FROM SM_tblMasterItem x JOIN SM_tblMaster h ON h.MRowID = x.MRowID WHERE IFNULL(IsLoad, 1) AND h.MasterID = SessionID
+            UNION ALL
+            SELECT z.dRowID, z.QtyUM1 FROM CZ_tblItemList z WHERE IFNULL(IsLoad, 1) AND z.SessionID = SessionID AND z.dRowID <> ''
+            UNION ALL
+            SELECT x.RowID, x.QtyUM1 - (SELECT IFNULL(SUM(r.QtyUM1), 0) FROM MM_tblMasterR r WHERE r.SMMRowID = x.MRowID AND r.SODRowID = x.SODRowID)
+              FROM SM_tblMasterItem x JOIN CZ_tblSelectedList l ON l.MRowID = x.MRowID AND l.SessionID = SessionID WHERE NOT IFNULL(IsLoad, 1)) q
+      JOIN SM_tblMasterItem s ON s.RowID = q.dRowID JOIN SM_tblMaster m ON m.MRowID = s.MRowID
+      JOIN SM_tblOrderItem d ON d.RowID = s.SODRowID LEFT JOIN SM_tblOrder o ON o.MRowID = d.MRowID
+      LEFT JOIN CL_tblItemList c ON c.ItemID = d.ItemID
+     WHERE q.QtyUM1 > 0;
+END //
+
+DELIMITER ;
