@@ -367,9 +367,10 @@ Public Class MMTests
     End Sub
 
     ' The order reports run as grids on an order of 30 products taking 60 of the material, 50 issued to it and a receipt of 12 products
-    ' that used 24: 18 products still to receive (MM81), and 26 used over the norm for the 12 (MM88).
+    ' that used 24: 18 products still to receive (MM81), 26 used over the norm for the 12 (MM88), and the receipt's 12 listed (MM41).
     <Theory>
     <InlineData("MM81", "FItemID", "T38P", "QtyUM1OR", "18")>
+    <InlineData("MM41", "FItemID", "T38P", "QtyUM1", "12")>
     <InlineData("MM88", "ItemID", "T38M", "QtyUM1D", "26")>
     Public Sub OrderReport_ShowsWhatTheOrderReceivedAndHolds(code As String, key As String, value As String, field As String, expected As String)
         Items()

@@ -3,22 +3,55 @@
 
 DELIMITER //
 
+-- OM_tmpLine for MM41/MM42 (iTrans 2): the product lines of the receipts from production orders (MF) dated Date1..Date2, in the
+-- shape and with the filters of OM's lines (OM_spReport_Lines; orders picked under ListID MO).
+CREATE PROCEDURE MM_spReport_LinesMF(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN ObjectID VARCHAR(50), IN MOID VARCHAR(50),
+    IN ItemID VARCHAR(50), IN StageID VARCHAR(50))
+BEGIN
+    DROP TEMPORARY TABLE IF EXISTS MM_tmpPick;
+    CREATE TEMPORARY TABLE MM_tmpPick AS
+    SELECT p.ListID, p.PrintID FROM CZ_tblPrintListed p WHERE p.SessionID = IFNULL(SessionID, '') AND p.PrintID <> '';
+    DROP TEMPORARY TABLE IF EXISTS OM_tmpLine;
+    CREATE TEMPORARY TABLE OM_tmpLine AS
+    SELECT e.TransID, e.MRowID, e.DocumentID, e.DocumentDate, e.BranchID, e.ObjectID, f.MOMRowID, f.RowID, f.FItemID, f.FColorID, f.FSizeID,
+           f.QtyUM1 AS Qty, f.UMID, f.QtyUM, f.CostOM, f.AmtBefVat, f.AmtOfVat, NULL AS DevDate, 0 AS AmtInv, o.OrderID AS MOID,
+           o.OrderDate AS MODate, o.StageID, IFNULL(c.ObjectName1, '') AS ObjectName1, IFNULL(t.ItemName1, '') AS ItemName1,
+           IFNULL(t.ItemGrpID, '') AS ItemGrpID, IFNULL(t.UMID1, '') AS UMID1
+      FROM GA_tblEntry e JOIN MM_tblProductF f ON f.MRowID = e.MRowID JOIN MM_tblOrder o ON o.MRowID = f.MOMRowID
+      LEFT JOIN CL_tblObjectList c ON c.ObjectID = e.ObjectID LEFT JOIN CL_tblItemList t ON t.ItemID = f.FItemID
+     WHERE e.TransID = 'MF' AND f.IsScrap = 0 AND e.DocumentDate BETWEEN Date1 AND Date2
+       AND (NOT EXISTS (SELECT 1 FROM MM_tmpPick k WHERE k.ListID = 'ADB') OR e.BranchID IN (SELECT k.PrintID FROM MM_tmpPick k WHERE k.ListID = 'ADB'))
+       AND (IFNULL(ObjectID, '') IN ('', '%') OR e.ObjectID = ObjectID
+            OR (ObjectID = '<Listed>' AND e.ObjectID IN (SELECT k.PrintID FROM MM_tmpPick k WHERE k.ListID = 'CLO')))
+       AND (IFNULL(MOID, '') IN ('', '%') OR o.OrderID = MOID OR o.MRowID = MOID
+            OR (MOID = '<Listed>' AND (o.OrderID IN (SELECT k.PrintID FROM MM_tmpPick k WHERE k.ListID = 'MO')
+                                       OR o.MRowID IN (SELECT k.PrintID FROM MM_tmpPick k WHERE k.ListID = 'MO'))))
+       AND (IFNULL(ItemID, '') IN ('', '%') OR f.FItemID = ItemID
+            OR (ItemID = '<Listed>' AND f.FItemID IN (SELECT k.PrintID FROM MM_tmpPick k WHERE k.ListID = 'CLI')))
+       AND (IFNULL(StageID, '') IN ('', '%') OR o.StageID = StageID);
+    DROP TEMPORARY TABLE IF EXISTS MM_tmpPick;
+END //
+
 -- Bảng kê sản phẩm gia công (iTrans 3): each line received or returned against an outsourcing order, with what it was billed;
--- iTrans 2 (the production receipts MF, not written yet) gives no rows.
+-- iTrans 2 (MM41, MM42): each line received from a production order (MM_spReport_LinesMF).
 CREATE PROCEDURE MM_rptProduct(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN SOID VARCHAR(50), IN MPID VARCHAR(50),
     IN MOID VARCHAR(50), IN ObjectID VARCHAR(50), IN StageID VARCHAR(50), IN RItemID VARCHAR(50), IN FItemID VARCHAR(50), IN iTrans TINYINT,
     IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN CreatorID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
-    CALL OM_spReport_Lines(SessionID, Date1, Date2, ObjectID, MOID, FItemID, StageID, 1);
+    IF IFNULL(iTrans, 3) = 2 THEN
+        CALL MM_spReport_LinesMF(SessionID, Date1, Date2, ObjectID, MOID, FItemID, StageID);
+    ELSE
+        CALL OM_spReport_Lines(SessionID, Date1, Date2, ObjectID, MOID, FItemID, StageID, 1);
+    END IF;
     SET @MM_tbl = CONCAT('`z', REPLACE(CONCAT(IFNULL(OutputName, ''), '_MM_tmpProduct'), '`', '``'), '`');
     SET @MM_sql = CONCAT('DROP TABLE IF EXISTS ', @MM_tbl);
     PREPARE MM_stmt FROM @MM_sql; EXECUTE MM_stmt; DEALLOCATE PREPARE MM_stmt;
     SET @MM_sql = CONCAT('CREATE TABLE ', @MM_tbl, ' AS SELECT l.TransID, l.MRowID, l.DocumentID, l.DocumentDate, ',
         'DATE_FORMAT(l.DocumentDate, ''%Y/%m'') AS PeriodID, l.BranchID, l.ObjectID, l.ObjectName1, l.MOID, l.StageID, l.FItemID, ',
         'l.ItemName1, l.ItemGrpID, l.FColorID, l.FSizeID, l.UMID1, l.Qty AS QtyUM1, l.UMID, l.QtyUM, l.CostOM, l.AmtBefVat, l.AmtOfVat, ',
-        'l.AmtBefVat + l.AmtOfVat AS AmtAftVat, l.AmtInv FROM OM_tmpLine l WHERE l.TransID <> ''OO'' AND ? = 3 ',
+        'l.AmtBefVat + l.AmtOfVat AS AmtAftVat, l.AmtInv FROM OM_tmpLine l WHERE l.TransID <> ''OO'' ',
         'ORDER BY l.DocumentDate, l.DocumentID, l.RowID');
-    PREPARE MM_stmt FROM @MM_sql; EXECUTE MM_stmt USING iTrans; DEALLOCATE PREPARE MM_stmt;
+    PREPARE MM_stmt FROM @MM_sql; EXECUTE MM_stmt; DEALLOCATE PREPARE MM_stmt;
     IF IsReturn THEN
         SET @MM_sql = CONCAT('SELECT p.* FROM ', @MM_tbl, ' p');
         PREPARE MM_stmt FROM @MM_sql; EXECUTE MM_stmt; DEALLOCATE PREPARE MM_stmt;
