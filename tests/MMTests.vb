@@ -340,6 +340,7 @@ Public Class MMTests
         order.ItemFLoad(False)
         order.ItemMP_Get()
         Assert.Equal({Product & "|T38P9|30.0000"}, order.ItemFData.Rows.Cast(Of DataRow).Select(Function(r) r("FItemID") & "|" & r("MPMRowID") & "|" & CDec(r("QtyUM1")).ToString("0.0000")))
+        Exec("CALL MM_spMaster_Del('T38P9')")
     End Sub
 
     ' A request takes from a plan what the plan's line still lacks in requests (50 planned, 15 requested: 35), and an order takes from a
@@ -364,6 +365,7 @@ Public Class MMTests
         order.ItemFLoad(False)
         order.ItemMR_Get("MR")
         Assert.Equal({Product & "|T38Q10|10.0000"}, order.ItemFData.Rows.Cast(Of DataRow).Select(Function(r) r("FItemID") & "|" & r("MRMRowID") & "|" & CDec(r("QtyUM1")).ToString("0.0000")))
+        Exec("CALL MM_spMaster_Del('T38P10')")
     End Sub
 
     ' The order reports run as grids on an order of 30 products taking 60 of the material, 50 issued to it and a receipt of 12 products
@@ -449,5 +451,6 @@ Public Class MMTests
         Assert.Equal({"1|1", "0|2"}, Rows("SELECT CONCAT(iLocked, '|', iTree) FROM MM_tblMasterP WHERE MRowID = 'T38P7' ORDER BY iTree"))
         Exec("CALL MM_spMasterP_Del('T38C7')")
         Assert.Equal({"0|1"}, Rows("SELECT CONCAT(iLocked, '|', iTree) FROM MM_tblMasterP WHERE MRowID = 'T38P7'"))
+        Exec("CALL MM_spMaster_Del('T38P7')")
     End Sub
 End Class
