@@ -312,4 +312,38 @@ Public Class YPTests
         row = Enumerable.Range(0, grid.RowCount).Single(Function(i) CStr(grid.GetRowCellValue(i, "EntryID")) = "YPRQ1")
         Assert.Equal("3", CStr(grid.GetRowCellValue(row, "DevShipNo")))
     End Sub
+
+    ' YPP71: the container's packing list shows the packages weighed once, by package number; a pallet and the packages on it
+    ' (weighed again: YPP72) are left out.
+    <Fact>
+    Public Sub Packing_ListsTheContainersPackagesWeighedOnce()
+        Exec("DELETE FROM SS_tblIdentityList WHERE ContNo = 'YPCONT'")
+        Exec("INSERT IGNORE INTO SS_tblContList (ContNo, ContType) VALUES ('YPCONT', '40HC')")
+        Exec("INSERT INTO SS_tblIdentityList (IdentityID, ContNo, PackNo, ParentID, ItemID, KgNet) VALUES ('YPTI2', 'YPCONT', 2, '', 'YPITEM', 12), " &
+             "('YPTI1', 'YPCONT', 1, '', 'YPITEM', 10), ('YPTP1', 'YPCONT', 3, '', 'YPITEM', 30), ('YPTI3', 'YPCONT', 1, 'YPTP1', 'YPITEM', 15)")
+        Dim screen = Session.Open("YPP71")
+        Session.Find(Of Welvotro.AP.AP_ucPrintListed)(screen, "AP_ucCont1").Text = "YPCONT"
+        Session.Press(Session.Find(Of Control)(screen, "JS_PrintBar1"), "btnGrid")
+        Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
+        Assert.Equal({"YPTI1", "YPTI2"}, Enumerable.Range(0, grid.RowCount).Select(Function(i) CStr(grid.GetRowCellValue(i, "IdentityID"))))
+    End Sub
+
+    ' YPF51: each open sales order line shows, for each production stage, what its production orders plan at that stage, what the
+    ' daily reports made on those order lines and what is left.
+    <Fact>
+    Public Sub Tracking_ShowsPlannedMadeAndLeftByStage()
+        Exec("INSERT IGNORE INTO CL_tblPMStage (StageID, StageName1) VALUES ('YPST', 'Công đoạn thử')")
+        Exec("INSERT IGNORE INTO SM_tblOrder (MRowID, OrderID, OrderDate, iClosed) VALUES ('YPTSO', 'YPSO1', CURDATE(), 0)")
+        Exec("INSERT IGNORE INTO SM_tblOrderItem (RowID, MRowID, ItemID, QtyUM1, DevDate) VALUES ('YPTSOD', 'YPTSO', 'YPITEM', 500, CURDATE())")
+        Exec("INSERT IGNORE INTO MM_tblOrder (MRowID, OrderID, OrderDate, TransID, StageID) VALUES ('YPTMO5', 'YPMO5', CURDATE(), 'MO', 'YPST')")
+        Exec("INSERT IGNORE INTO MM_tblOrderF (RowID, MRowID, FItemID, QtyUM1, SODRowID) VALUES ('YPTMOF5', 'YPTMO5', 'YPITEM', 400, 'YPTSOD')")
+        Exec("DELETE FROM YP_tblDailyWork WHERE MOfRowID = 'YPTMOF5'")
+        Exec("INSERT INTO YP_tblDailyWork (RowID, MRowID, ShiftSub, MachineID, MOfRowID, QtyUM1IV) VALUES ('YPT51W', 'YPT51', '1N1', 'YPMAC1', 'YPTMOF5', 150)")
+        Dim screen = Session.Open("YPF51")
+        Session.Press(Session.Find(Of Control)(screen, "JS_PrintBar1"), "btnGrid")
+        Dim grid = Session.Find(Of GridView)(screen, "dgbList")
+        Assert.NotNull(grid.Columns("DynYPST3"))
+        Dim row = Enumerable.Range(0, grid.RowCount).Select(Function(i) grid.GetDataRow(i)).Single(Function(r) CStr(r("SOdRowID")) = "YPTSOD")
+        Assert.Equal({400D, 150D, 250D}, {1, 2, 3}.Select(Function(n) CDec(row("DynYPST" & n))))
+    End Sub
 End Class

@@ -147,7 +147,11 @@ BEGIN
            IFNULL(e1.EmpName, '') AS Emp1Name, IFNULL(e2.EmpID, '') AS Emp2ID,
            IFNULL(e2.EmpName, '') AS Emp2Name, IFNULL(e3.EmpID, '') AS Emp3ID, IFNULL(e3.EmpName, '') AS Emp3Name,
            IFNULL(e4.EmpID, '') AS Emp4ID,
-           IFNULL(e4.EmpName, '') AS Emp4Name, CONCAT(w.MachineID, ' ', IFNULL(m.MachineName1, '')) AS CellHint
+           IFNULL(e4.EmpName, '') AS Emp4Name, CONCAT(w.MachineID, ' ', IFNULL(m.MachineName1, '')) AS CellHint,
+           IFNULL(f.FItemID, w.ViewI3ID) AS FItemID, IFNULL(f.SOMRowID, '') AS SOMRowID, IFNULL(l.DepartID, '') AS DepartID,
+           IFNULL(m.MachineName2, '') AS MachineName2, IFNULL(i.UMID3, '') AS UMID3, CAST(0 AS DECIMAL(18,4)) AS QtyUM1BB,
+           CAST(0 AS DECIMAL(18,4)) AS QtyUM2BB, IFNULL(i.Factor1, 0) AS Factor1, IFNULL(i.Factor3, 0) AS Factor3,
+           IFNULL(i.iDecUM1, 0) AS iDecUM1, IFNULL(i.iDecUM2, 0) AS iDecUM2, IFNULL(i.iDecUM3, 0) AS iDecUM3
       FROM (SELECT t.* FROM YP_tblDailyWork t WHERE t.MRowID = MRowID AND t.ShiftSub = ShiftSub
             UNION ALL
             SELECT REPLACE(UUID(), '-', ''), MRowID, ShiftSub, c.MachineID, '', '', '', '', 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0,
@@ -160,6 +164,8 @@ BEGIN
       LEFT JOIN EM_tblMachine m ON m.MachineID = w.MachineID
       LEFT JOIN CL_tblItemList i ON i.ItemID = w.ViewI3ID
       LEFT JOIN CL_tblPMStep s ON s.StepID = w.StepID
+      LEFT JOIN MM_tblOrderF f ON f.RowID = w.MOfRowID
+      LEFT JOIN YP_tblDailyList l ON l.MRowID = w.MRowID
       LEFT JOIN HR_tblEmpList e1 ON e1.EmpRowID = w.EmpRow1ID
       LEFT JOIN HR_tblEmpList e2 ON e2.EmpRowID = w.EmpRow2ID
       LEFT JOIN HR_tblEmpList e3 ON e3.EmpRowID = w.EmpRow3ID

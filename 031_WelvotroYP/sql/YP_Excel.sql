@@ -133,13 +133,10 @@ BEGIN
 END //
 
 -- The capacity sheet (YP_tmpCapacity: CodeID, DepartID, Pattern, UMID1, UMID2, DailyQty1, DailyQty2, WorkDay, WorkEmp) in place of
--- the line's capacity; the call names no output, so the sheet is the latest imported under any.
-CREATE PROCEDURE YP_spCapacity_Excel(IN TransID VARCHAR(10))
+-- the line's capacity, shown without being saved.
+CREATE PROCEDURE YP_spCapacity_Excel(IN TransID VARCHAR(10), IN OutputName VARCHAR(100))
 BEGIN
-    DECLARE tbl VARCHAR(200);
-    SELECT t.TABLE_NAME INTO tbl FROM information_schema.TABLES t
-     WHERE t.TABLE_SCHEMA = DATABASE() AND t.TABLE_NAME LIKE 'z%\_YP\_tmpCapacity' ORDER BY t.CREATE_TIME DESC LIMIT 1;
-    CALL YP_spSheetGet(SUBSTRING(tbl, 2, LENGTH(tbl) - LENGTH('_YP_tmpCapacity') - 1), 'YP_tmpCapacity');
+    CALL YP_spSheetGet(OutputName, 'YP_tmpCapacity');
     START TRANSACTION;
     DELETE c FROM YP_tblCapacity c WHERE c.TransID = TransID;
     INSERT INTO YP_tblCapacity (TransID, CodeID, DepartID, Pattern, UMID1, UMID2, DailyQty1, DailyQty2, WorkDay, WorkEmp)

@@ -38,14 +38,29 @@ BEGIN
     CALL YP_spOut(OutputName, 'tmp43Coated', IsReturn);
 END //
 
--- The open sales order lines with line TransID's print condition into z..<Name> (and z..<Name>2, the stages the grid adds columns
--- for: none kept here).
+-- The open sales order lines with line TransID's print condition into z..<Name>, with three columns a production stage
+-- (Dyn<StageID>1 planned: the production orders' quantity of the line at that stage, 2 made: the daily reports on those order lines,
+-- 3 left), and into z..<Name>2 the stages the grid adds those columns for.
 CREATE PROCEDURE YP_spRptTrack(IN TransID VARCHAR(10), IN Name VARCHAR(50), IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
+    DROP TEMPORARY TABLE IF EXISTS YP_tmpStage;
+    CREATE TEMPORARY TABLE YP_tmpStage AS
+    SELECT f.SODRowID, m.StageID, SUM(f.QtyUM1) AS Q1,
+           SUM(IFNULL((SELECT SUM(w.QtyUM1IV + w.AdjQty1) FROM YP_tblDailyWork w WHERE w.MOfRowID = f.RowID), 0)) AS Q2
+      FROM MM_tblOrderF f
+      JOIN MM_tblOrder m ON m.MRowID = f.MRowID
+     WHERE f.SODRowID <> '' AND m.StageID <> ''
+     GROUP BY f.SODRowID, m.StageID;
     DROP TEMPORARY TABLE IF EXISTS YP_tmpOut;
-    CREATE TEMPORARY TABLE YP_tmpOut AS SELECT CAST('' AS CHAR(50)) AS StageID FROM DUAL WHERE 0;
+    CREATE TEMPORARY TABLE YP_tmpOut AS SELECT DISTINCT s.StageID FROM YP_tmpStage s;
+    SET SESSION group_concat_max_len = 1000000;
+    SELECT IFNULL(GROUP_CONCAT(CONCAT(', SUM(CASE WHEN s.StageID = ', QUOTE(o.StageID), ' THEN s.Q1 ELSE 0 END) AS `Dyn',
+                  REPLACE(o.StageID, '`', '``'), '1`, SUM(CASE WHEN s.StageID = ', QUOTE(o.StageID), ' THEN s.Q2 ELSE 0 END) AS `Dyn',
+                  REPLACE(o.StageID, '`', '``'), '2`, SUM(CASE WHEN s.StageID = ', QUOTE(o.StageID), ' THEN s.Q1 - s.Q2 ELSE 0 END) AS `Dyn',
+                  REPLACE(o.StageID, '`', '``'), '3`') ORDER BY o.StageID SEPARATOR ''), '') INTO @YP_cols FROM YP_tmpOut o;
     CALL YP_spOut(OutputName, CONCAT(Name, '2'), 0);
-    CREATE TEMPORARY TABLE YP_tmpOut AS
+    DROP TEMPORARY TABLE IF EXISTS YP_tmpBase;
+    CREATE TEMPORARY TABLE YP_tmpBase AS
     SELECT d.RowID AS SOdRowID, o.OrderID AS SOID, o.OrderDate, o.ObjectID, IFNULL(c.ObjectName1, '') AS ObjectName1, d.ItemID,
            IFNULL(i.ItemName1, '') AS ItemName1, d.QtyUM1, d.DevDate, IFNULL(t.TrackID, '') AS TrackID,
            CASE IFNULL(t.TrackID, '') WHEN 'YS' THEN N'Đủ điều kiện in' WHEN 'NO' THEN N'Chưa đủ điều kiện in' ELSE '' END AS TrackName1,
@@ -55,8 +70,12 @@ BEGIN
       LEFT JOIN YP_tblTracking t ON t.TransID = TransID AND t.SOdRowID = d.RowID
       LEFT JOIN CL_tblObjectList c ON c.ObjectID = o.ObjectID
       LEFT JOIN CL_tblItemList i ON i.ItemID = d.ItemID
-     WHERE o.iClosed = 0
-     ORDER BY o.OrderDate, o.OrderID, d.RowID;
+     WHERE o.iClosed = 0;
+    SET @YP_sql = CONCAT('CREATE TEMPORARY TABLE YP_tmpOut AS SELECT b.*', @YP_cols, ' FROM YP_tmpBase b ',
+                         'LEFT JOIN YP_tmpStage s ON s.SODRowID = b.SOdRowID GROUP BY b.SOdRowID ORDER BY b.OrderDate, b.SOID, b.SOdRowID');
+    PREPARE YP_stmt FROM @YP_sql; EXECUTE YP_stmt; DEALLOCATE PREPARE YP_stmt;
+    DROP TEMPORARY TABLE YP_tmpBase;
+    DROP TEMPORARY TABLE YP_tmpStage;
     CALL YP_spOut(OutputName, Name, IsReturn);
 END //
 

@@ -28,6 +28,7 @@ Public Class YP_clsCapacity
                 .SqlText = "YP_spCapacity_Excel"
                 .SqlParaClear()
                 .SqlParaAdd("@TransID", TransID)
+                .SqlParaAdd("@OutputName", JS_OutputName)
                 ListData = .ReturnDataTable
             End With
             ListBind.DataSource = ListData

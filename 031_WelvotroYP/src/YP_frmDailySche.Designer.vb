@@ -148,7 +148,7 @@ Partial Class YP_frmDailySche
         Me.JS_ActionBar1.DelText = "Xóa"
         Me.JS_ActionBar1.DelToolTip = "Xóa tất cả dữ liệu lịch sx(Ctrl+B)"
         Me.JS_ActionBar1.DelVisible = False
-        Me.JS_ActionBar1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.JS_ActionBar1.Dock = System.Windows.Forms.DockStyle.Top
         Me.JS_ActionBar1.EditEnable = True
         Me.JS_ActionBar1.EditImage = CType(resources.GetObject("JS_ActionBar1.EditImage"), System.Drawing.Image)
         Me.JS_ActionBar1.EditText = "Sửa"
