@@ -1,7 +1,8 @@
 ﻿Imports DevExpress.XtraGrid.Views.Grid
 
 ' PM's screens opened from the menu: the purchase receipt (PI) and return (PT) saved with their lines and reopened, their stock
-' lines, the invoice (PV) that bills a receipt's lines, the order (PO) and request (PR) saved and reopened, and the report screens' layouts.
+' lines, the invoice (PV) that bills a receipt's lines, the order (PO), request (PR) and price comparison (PC) saved and reopened, the
+' lines that plans and sales orders' materials offer, and the report screens' layouts.
 <Collection("Program")>
 Public Class PMTests
     Private Const Vendor = "T9MV", Item = "T9MI", Store = "T9MK"
@@ -277,5 +278,58 @@ Public Class PMTests
         Assert.Equal("7", saved.Single().Split(" "c)(1))
         Dim list = Session.Find(Of GridView)(Session.Open("PR"), "dgvList")
         Assert.Contains(saved(0).Split(" "c)(0), Enumerable.Range(0, list.RowCount).Select(Function(n) CStr(list.GetRowCellValue(n, "MRowID"))))
+    End Sub
+    ' A price comparison takes the line of the request whose number is typed, saves it with the vendor's quote, and reopens in the list.
+    <Fact>
+    Public Sub Compare_TakesATypedRequestsLineAndSavesTheQuote()
+        Clear()
+        Exec("DELETE i, c FROM PM_tblCompare c LEFT JOIN PM_tblCompareItem i ON i.MRowID = c.MRowID WHERE c.StaffID = '" & Vendor & "'")
+        Exec("DELETE FROM PM_tblRequestItem WHERE MRowID = 'T9MPR'")
+        Exec("REPLACE INTO PM_tblRequest (MRowID, RequestID, RequestDate, StaffID, TransID) VALUES ('T9MPR', 'T9MPR', CURDATE(), '" & Vendor & "', 'PR')")
+        Exec("INSERT INTO PM_tblRequestItem (RowID, MRowID, ItemID, QtyUM1) VALUES ('T9MPRD', 'T9MPR', '" & Item & "', 6)")
+        Dim screen = Session.Open("PC")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "slkStaffID", Vendor)
+        Session.Enter(screen, "txtMemo1", "So sánh thử")
+        Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabDetail")
+        tabs.GetType().GetMethod("RaiseHeaderButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(tabs, {tabs.CustomHeaderButtons(0)})
+        Session.Enter(screen, "txtPRID", "T9MPR")
+        Session.Press(screen, "btnPRID")
+        Dim lines = Session.Find(Of GridView)(screen, "dgbItem")
+        lines.SetRowCellValue(0, "Vendor1ID", Vendor)
+        lines.SetRowCellValue(0, "Unit1Cost", 12000)
+        Using Session.Answer(DialogResult.Cancel)
+            Session.Press(screen, "btnSave")
+        End Using
+        Dim saved = Rows("SELECT CONCAT(c.MRowID, ' ', i.PRDRowID, ' ', CAST(i.QtyUM AS UNSIGNED), ' ', CAST(i.Unit1Cost AS UNSIGNED)) FROM PM_tblCompareItem i JOIN PM_tblCompare c ON c.MRowID = i.MRowID WHERE c.StaffID = '" & Vendor & "'")
+        Assert.Equal("T9MPRD 6 12000", saved.Single().Substring(saved(0).IndexOf(" "c) + 1))
+        Dim list = Session.Find(Of GridView)(Session.Open("PC"), "dgvList")
+        Assert.Contains(saved(0).Split(" "c)(0), Enumerable.Range(0, list.RowCount).Select(Function(n) CStr(list.GetRowCellValue(n, "MRowID"))))
+    End Sub
+    ' A production plan's line offers a request and an order what the requests, or the orders, have not yet taken of it.
+    <Fact>
+    Public Sub Plan_OffersWhatIsLeftOfItsLine()
+        Exec("REPLACE INTO MM_tblMaster (MRowID, MasterID, MasterDate, TransID) VALUES ('T9MMP', 'T9MMP1', CURDATE(), 'MP')")
+        Exec("REPLACE INTO MM_tblMasterR (RowID, MRowID, ItemID, QtyUM1) VALUES ('T9MMPR', 'T9MMP', '" & Item & "', 10)")
+        Exec("REPLACE INTO PM_tblRequestItem (RowID, MRowID, MPMRowID, ItemID, QtyUM1) VALUES ('T9MMPQ', 'T9MMPQ', 'T9MMP', '" & Item & "', 4)")
+        Exec("REPLACE INTO PM_tblOrderItem (RowID, MRowID, MPMRowID, ItemID, QtyUM1) VALUES ('T9MMPO', 'T9MMPO', 'T9MMP', '" & Item & "', 3)")
+        Using request = GetTable("CALL PM_spRequestItem_GMP('T9MMP1', 1)"), order = GetTable("CALL PM_spOrderItem_GMP('T9MMP1', 1, 0)")
+            Assert.Equal("6 7", CDec(request.Rows.Cast(Of DataRow).Single()("QtyUM1")).ToString("0") & " " & CDec(order.Rows.Cast(Of DataRow).Single()("QtyUM")).ToString("0"))
+        End Using
+    End Sub
+
+    ' A sales order's materials (its lines' norms) offer an order what the orders have not yet taken, and load the quantity chosen.
+    <Fact>
+    Public Sub SalesOrderMaterials_OfferTheNormLessWhatIsOrdered()
+        Exec("REPLACE INTO SM_tblOrder (MRowID, OrderID, OrderDate) VALUES ('T9MSO', 'T9MSO', CURDATE())")
+        Exec("DELETE FROM WM_tblNormSO WHERE SOMRowID = 'T9MSO'")
+        Exec("INSERT INTO WM_tblNormSO (SOMRowID, SODRowID, ItemID, QtyUM1) VALUES ('T9MSO', 'T9MSOD', '" & Item & "', 8)")
+        Exec("REPLACE INTO PM_tblOrderItem (RowID, MRowID, SODRowID, ItemID, QtyUM1) VALUES ('T9MSOO', 'T9MSOO', 'T9MSOD', '" & Item & "', 5)")
+        Exec("DELETE FROM CZ_tblSelectedList WHERE SessionID = 'T9MCSO'")
+        Exec("DELETE FROM CZ_tblItemList WHERE SessionID = 'T9MCSO'")
+        Exec("INSERT INTO CZ_tblSelectedList (SessionID, MRowID) VALUES ('T9MCSO', 'T9MSO')")
+        Assert.Equal({"3"}, GetTable("CALL PM_spOrderItem_CSO('T9MCSO', 1)").Rows.Cast(Of DataRow).Select(Function(r) CDec(r("QtyUM1RM")).ToString("0")))
+        Exec("INSERT INTO CZ_tblItemList (SessionID, SODRowID, ViewI3ID, QtyUM1) VALUES ('T9MCSO', 'T9MSOD', '" & Item & "||', 2)")
+        Assert.Equal({"2"}, GetTable("CALL PM_spOrderItem_CSO('T9MCSO', 0)").Rows.Cast(Of DataRow).Select(Function(r) CDec(r("QtyUM")).ToString("0")))
     End Sub
 End Class

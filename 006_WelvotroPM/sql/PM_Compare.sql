@@ -158,8 +158,11 @@ BEGIN
                    t.Vendor2ID, t.Vendor3ID, t.Unit0Cost, t.Unit1Cost, t.Unit2Cost, t.Unit3Cost, t.Notes1, t.Notes2, t.Notes3, t.mRow0ID,
                    t.dRow1ID, t.dRow2ID, t.dRow3ID, t.Remark
               FROM PM_tmpCompareItem t WHERE IFNULL(IsTemp, 0) AND t.SessionID = MRowID AND t.IsDel = 0) x
-      LEFT JOIN PM_tblRequestItem d ON d.RowID = x.PRDRowID
-      LEFT JOIN PM_tblRequest r ON r.MRowID = d.MRowID
+      LEFT JOIN (SELECT q.RowID, q.MRowID, q.ItemID, q.ColorID, q.SizeID, q.iRow FROM PM_tblRequestItem q WHERE IFNULL(TransRQ, 'PR') = 'PR'
+                 UNION ALL
+                 SELECT o.RowID, o.MRowID, o.FItemID, o.FColorID, o.FSizeID, o.iRow FROM MM_tblRequireItem o WHERE IFNULL(TransRQ, 'PR') <> 'PR') d
+        ON d.RowID = x.PRDRowID
+      LEFT JOIN (SELECT q.MRowID, q.RequestID FROM PM_tblRequest q UNION ALL SELECT o.MRowID, o.RequireID FROM MM_tblRequire o) r ON r.MRowID = d.MRowID
       LEFT JOIN CL_tblItemList c ON c.ItemID = d.ItemID
       LEFT JOIN CL_tblObjectList v0 ON v0.ObjectID = x.Vendor0ID
       LEFT JOIN CL_tblObjectList v1 ON v1.ObjectID = x.Vendor1ID
@@ -175,7 +178,8 @@ BEGIN
     SELECT d.MRowID AS PRMRowID, d.RowID AS PRDRowID, r.RequestID AS PRID, r.RequestDate AS PRDate, d.ItemID, c.ItemName1, d.ColorID,
            d.SizeID, c.UMID1 AS UMID, c.UMID1, c.UMID2, c.UMID3, c.Factor1, c.Factor3, d.QtyUM1 AS QtyUM, d.QtyUM1, d.QtyUM2, d.QtyUM3,
            d.DevDate, d.Remark1, '' AS RowID, '' AS MRowID, 0 AS iVendorGet, '' AS Vendor0ID, '' AS Vendor1ID, '' AS Vendor2ID,
-           '' AS Vendor3ID, 0 AS Unit0Cost, 0 AS Unit1Cost, 0 AS Unit2Cost, 0 AS Unit3Cost, 0 AS iLocked
+           '' AS Vendor3ID, 0 AS Unit0Cost, 0 AS Unit1Cost, 0 AS Unit2Cost, 0 AS Unit3Cost, 0 AS iLocked,
+           d.QtyUM1 - IFNULL((SELECT SUM(k.QtyUM1) FROM PM_tblCompareItem k WHERE k.PRDRowID = d.RowID), 0) AS QtyUM1RM
       FROM PM_tblRequestItem d
       JOIN PM_tblRequest r ON r.MRowID = d.MRowID
       LEFT JOIN CL_tblItemList c ON c.ItemID = d.ItemID
@@ -183,6 +187,24 @@ BEGIN
         OR (IFNULL(IsLoad, 0) AND EXISTS (SELECT 1 FROM CZ_tblItemList z WHERE z.SessionID = SessionID AND z.dRowID = d.RowID))
         OR (IFNULL(IsLoad, 0) AND r.RequestID = SessionID)
      ORDER BY r.RequestID, d.iRow;
+END //
+
+-- As PM_spCompareItem_GPR, from the outsourcing requirements (OR, MM_tblRequire) picked by PM_frmCompareGOR: their products to compare.
+CREATE PROCEDURE PM_spCompareItem_GOR(IN SessionID VARCHAR(20), IN IsLoad BOOLEAN)
+BEGIN
+    SELECT d.MRowID AS PRMRowID, d.RowID AS PRDRowID, r.RequireID AS PRID, r.RequireDate AS PRDate, d.FItemID AS ItemID, c.ItemName1,
+           d.FColorID AS ColorID, d.FSizeID AS SizeID, c.UMID1 AS UMID, c.UMID1, c.UMID2, c.UMID3, c.Factor1, c.Factor3,
+           d.QtyUM1 AS QtyUM, d.QtyUM1, d.QtyUM2, 0 AS QtyUM3, d.DateTime2 AS DevDate, d.Remark1, '' AS RowID, '' AS MRowID,
+           0 AS iVendorGet, '' AS Vendor0ID, '' AS Vendor1ID, '' AS Vendor2ID, '' AS Vendor3ID, 0 AS Unit0Cost, 0 AS Unit1Cost,
+           0 AS Unit2Cost, 0 AS Unit3Cost, 0 AS iLocked,
+           d.QtyUM1 - IFNULL((SELECT SUM(k.QtyUM1) FROM PM_tblCompareItem k WHERE k.PRDRowID = d.RowID), 0) AS QtyUM1RM
+      FROM MM_tblRequireItem d
+      JOIN MM_tblRequire r ON r.MRowID = d.MRowID AND r.TransID = 'OR'
+      LEFT JOIN CL_tblItemList c ON c.ItemID = d.FItemID
+     WHERE (NOT IFNULL(IsLoad, 0) AND EXISTS (SELECT 1 FROM CZ_tblSelectedList s WHERE s.SessionID = SessionID AND s.MRowID = d.MRowID))
+        OR (IFNULL(IsLoad, 0) AND EXISTS (SELECT 1 FROM CZ_tblItemList z WHERE z.SessionID = SessionID AND z.dRowID = d.RowID))
+        OR (IFNULL(IsLoad, 0) AND r.RequireID = SessionID)
+     ORDER BY r.RequireID, d.iRow;
 END //
 
 -- Chooses the price of each line staged under SessionID: the vendor of the lowest quote above zero (1 to 3) becomes Vendor0.

@@ -331,3 +331,25 @@ BEGIN
 END //
 
 DELIMITER ;
+
+-- What a receipt (or return, TransIV) takes from the labels scanned under SessionID (SS_frmScaleItem, SS_frmIdentityRget: SS_tmpIdentity):
+-- a line a label, its item, store, place and weighed quantities, as new lines of the document.
+DELIMITER //
+
+CREATE PROCEDURE PM_spReceiveItem_GSS(IN SessionID VARCHAR(20), IN TransIV VARCHAR(10))
+BEGIN
+    DELETE t FROM PM_tmpReceiveItem t WHERE t.SessionID = SessionID;
+    INSERT INTO PM_tmpReceiveItem (SessionID, RowID, MRowID, SOMRowID, ItemID, AbcID, UMID, QtyUM, QtyUM1, QtyUM2, QtyUM3, VatID, StoreID, LocalID,
+           IvmAcctID, IdentityID, IsScale, RdRowID, iRow)
+    SELECT SessionID, PM_fnNewID(), '', s.SOmRowID, l.ItemID, s.AbcID, IFNULL(c.UMID1, ''), s.QtyUM1, s.QtyUM1, s.QtyUM2, s.QtyUM3,
+           IFNULL(c.VatID1, ''), s.StoreID, s.LocalID, IF(s.IvmAcctID = '', IFNULL(c.IvmAcctID, ''), s.IvmAcctID), s.IdentityID, 1, s.RdRowID,
+           ROW_NUMBER() OVER (ORDER BY s.CreatedDate, s.IdentityID)
+      FROM SS_tmpIdentity s
+      JOIN SS_tblIdentityList l ON l.IdentityID = s.IdentityID
+      LEFT JOIN CL_tblItemList c ON c.ItemID = l.ItemID
+     WHERE s.SessionID = SessionID;
+    CALL PM_spReceiveItem_Load('', TransIV, SessionID, TRUE);
+    DELETE t FROM PM_tmpReceiveItem t WHERE t.SessionID = SessionID;
+END //
+
+DELIMITER ;

@@ -2,7 +2,7 @@
 -- PM_frmCompare: its list PC and lines PCI, banded), as PM_spPriceMatrix_Find/PM_spPriceMatrixItem_Load and PM_spCompare_Find/
 -- PM_spCompareItem_Load return them; lookups (10) and combos (6) where the screens load a CL list. The comparison's transaction and
 -- document map.
-INSERT IGNORE INTO AD_tblTransList (TransID, TransName1, ModuleID, iRow) SELECT l.MenuID, l.MenuName1, l.ModuleID, l.iRow FROM AD_tblMenuList l WHERE l.MenuID = 'PC';
+INSERT IGNORE INTO AD_tblTransList (TransID, TransName1, ModuleID, iRow) SELECT l.MenuID, l.MenuName1, l.ModuleID, l.iRow FROM AD_tblMenuList l WHERE l.MenuID IN ('PC', 'PR');
 INSERT INTO AP_tblEntryMap (TransID, TblName, IDName, DateName) VALUES ('PC', 'PM_tblCompare', 'EntryID', 'EntryDate');
 INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly, IsCount, IsFilterRow, IsGroupPanel, IsShowFooter) VALUES
 ('PP', N'Bảng giá hàng mua', 1, 0, 1, 0, 0), ('PPI', N'Bảng giá hàng mua: mặt hàng', 0, 0, 0, 0, 0),
@@ -59,3 +59,14 @@ INSERT INTO AP_tblFindBar (FindID, DataFind, DataField, DataType, DataCaption1, 
 ('PP', 'Q.MatrixID', 'Q.MatrixID', 4, N'Số bảng giá', 'Number', 'Like', 1), ('PP', 'Q.ObjectID', 'Q.ObjectID', 4, N'Nhà cung cấp', 'Vendor', 'Like', 2),
 ('PC', 'P.EntryID', 'P.EntryID', 4, N'Số phiếu', 'Number', 'Like', 1), ('PC', 'P.StaffID', 'P.StaffID', 4, N'Nhân viên', 'Staff', 'Like', 2),
 ('PC', 'P.iClosed', 'iClosed', 1, N'Đã đóng', 'Closed', '=', 3);
+-- The lines that the comparison's pickers offer (PM_frmCompareGPR: PR2PC, PM_frmCompareGOR: OR2PC), as PM_spCompareItem_GPR/_GOR return them.
+INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly, IsCount, IsFilterRow, IsGroupPanel, IsShowFooter) VALUES
+('PR2PC', N'Yêu cầu mua: mặt hàng để so sánh giá', 1, 0, 1, 0, 1), ('OR2PC', N'Yêu cầu gia công: sản phẩm để so sánh giá', 1, 0, 1, 0, 1);
+INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex, IsSum, IsAllowEdit, IsVisible)
+SELECT g.GridID, c.ColName, c.ColName, c.GridCaption, c.ColWidth, c.ColType, 0, c.ColFormat, c.ColIndex, c.IsSum, 0, 1
+  FROM (SELECT 'PR2PC' AS GridID UNION ALL SELECT 'OR2PC') g
+ CROSS JOIN (SELECT 'PRID' AS ColName, N'Số yêu cầu' AS GridCaption, 90 AS ColWidth, 4 AS ColType, '' AS ColFormat, 0 AS ColIndex, 0 AS IsSum
+             UNION ALL SELECT 'PRDate', N'Ngày', 80, 3, '', 1, 0 UNION ALL SELECT 'ItemID', N'Mặt hàng', 90, 4, '', 2, 0
+             UNION ALL SELECT 'ItemName1', N'Tên mặt hàng', 200, 4, '', 3, 0 UNION ALL SELECT 'UMID', N'Đvt', 50, 4, '', 4, 0
+             UNION ALL SELECT 'QtyUM1', N'Số lượng', 90, 2, 'Q', 5, 1 UNION ALL SELECT 'QtyUM1RM', N'Còn lại', 90, 2, 'Q', 6, 1
+             UNION ALL SELECT 'DevDate', N'Ngày cần hàng', 80, 3, '', 7, 0 UNION ALL SELECT 'Remark1', N'Ghi chú', 150, 4, '', 8, 0) c;
