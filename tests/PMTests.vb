@@ -306,6 +306,18 @@ Public Class PMTests
         Dim list = Session.Find(Of GridView)(Session.Open("PC"), "dgvList")
         Assert.Contains(saved(0).Split(" "c)(0), Enumerable.Range(0, list.RowCount).Select(Function(n) CStr(list.GetRowCellValue(n, "MRowID"))))
     End Sub
+    ' A vendor's price list entered on its screen saves its tier and reopens in the list.
+    <Fact>
+    Public Sub PriceList_SavesItsTierAndReopens()
+        Clear()
+        Exec("DELETE i, m FROM PM_tblPriceMatrix m LEFT JOIN PM_tblPriceMatrixItem i ON i.MRowID = m.MRowID WHERE m.ObjectID = '" & Vendor & "'")
+        SavedEntry("PP", "slkObjectID=" & Vendor, "cmbOrglID=VND", "txtMemo1=Bảng giá thử", "ItemID=" & Item, "UMID=KG", "QtyUM=10", "UnitUM=21000")
+        Dim saved = Rows("SELECT CONCAT(m.MRowID, ' ', CAST(i.QtyUM AS UNSIGNED), ' ', CAST(i.UnitUM AS UNSIGNED)) FROM PM_tblPriceMatrixItem i JOIN PM_tblPriceMatrix m ON m.MRowID = i.MRowID WHERE m.ObjectID = '" & Vendor & "'")
+        Assert.Equal("10 21000", saved.Single().Substring(saved(0).IndexOf(" "c) + 1))
+        Dim list = Session.Find(Of GridView)(Session.Open("PP"), "dgvList")
+        Assert.Contains(saved(0).Split(" "c)(0), Enumerable.Range(0, list.RowCount).Select(Function(n) CStr(list.GetRowCellValue(n, "MRowID"))))
+    End Sub
+
     ' A production plan's line offers a request and an order what the requests, or the orders, have not yet taken of it.
     <Fact>
     Public Sub Plan_OffersWhatIsLeftOfItsLine()
