@@ -279,4 +279,124 @@ Public Class GATests
         Dim after = lines()
         Assert.Equal({0D, 1000D, 0D, 1000D, 0D, 1000D, 0D, 1000D, 0D, 1000D}, after.Zip(before, Function(a, b) a - b).ToArray())
     End Sub
+    ' Posts the entry mRowID on the day with its lines, each "AccountID, Debit, Credit, DebtObjID, ProjID, OffsetID".
+    Private Shared Sub Post(mRowID As String, day As String, ParamArray lines As String())
+        Exec("DELETE FROM GA_tblEntryDetail WHERE MRowID = '" & mRowID & "'")
+        Exec("DELETE FROM GA_tblEntry WHERE MRowID = '" & mRowID & "'")
+        Exec("INSERT INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, TransID) VALUES ('" & mRowID & "', '" & mRowID & "', '" & day & "', 'GJ')")
+        Exec("INSERT INTO GA_tblEntryDetail (RowID, MRowID, iRow, AccountID, Debit, Credit, DebtObjID, ProjID, OffsetID) VALUES " &
+             String.Join(", ", lines.Select(Function(l, i) "('" & mRowID & i & "', '" & mRowID & "', " & i & ", " & l & ")")))
+    End Sub
+
+    Private Shared Function Cells(grid As GridView, ParamArray fields As String()) As String()
+        Return Enumerable.Range(0, grid.RowCount).Select(Function(r) String.Join(" ", fields.Select(Function(f)
+                                                                                                     Dim v = grid.GetRowCellValue(r, f)
+                                                                                                     Return If(TypeOf v Is Decimal, CDec(v).ToString("0.##"), CStr(If(IsDBNull(v), "", v)))
+                                                                                                 End Function))).ToArray()
+    End Function
+
+    ' The balance sheet's analysis lists each period's lines with the amount of the period before and the change: June's own movement.
+    <Fact>
+    Public Sub BalanceSheetAnalysis_ListsEachPeriodWithTheChangeFromThePeriodBefore()
+        Post("TGA-A1", "2030-06-05", "'1111', 700, 0, '', '', '1'", "'4111', 0, 700, '', '', '1'")
+        Dim screen = Session.Open("GA97")
+        Session.Find(Of AP_PeriodList)(screen, "AP_PeriodList1").PeriodID1 = "2030/05"
+        Session.Find(Of AP_PeriodList)(screen, "AP_PeriodList1").PeriodID2 = "2030/06"
+        Session.Press(screen, "btnGrid")
+        Dim rows = Cells(Session.Find(Of GridView)(screen, "dgvGrid"), "PeriodID", "CodeID", "Amount", "AmountPrev", "Diff")
+        For Each code In {"110", "270", "410", "440"}
+            Dim prev = rows.Single(Function(r) r.StartsWith("2030/05 " & code & " ")).Split(" "c)
+            Dim cur = rows.Single(Function(r) r.StartsWith("2030/06 " & code & " ")).Split(" "c)
+            Assert.Equal({prev(2), "700"}, {cur(3), cur(4)})
+        Next
+    End Sub
+
+    ' A ratio divides its terms' lines (the gross margin: gross profit over net revenue); comparing two periods lists those two alone.
+    <Fact>
+    Public Sub Ratios_DivideTheStatementLinesAndCompareTheTwoPeriodsAlone()
+        Post("TGA-R1", "2030-09-06", "'131', 1000, 0, '', '', '1'", "'5111', 0, 1000, '', '', '1'", "'632', 600, 0, '', '', '2'", "'1561', 0, 600, '', '', '2'")
+        Dim screen = Session.Open("GA95")
+        Session.Find(Of AP_PeriodList)(screen, "AP_PeriodList1").PeriodID1 = "2030/07"
+        Session.Find(Of AP_PeriodList)(screen, "AP_PeriodList1").PeriodID2 = "2030/09"
+        Session.Find(Of AP_Option2)(screen, "optPeriod").Value = 2
+        Session.Press(screen, "btnGrid")
+        Dim rows = Cells(Session.Find(Of GridView)(screen, "dgvGrid"), "CodeID", "PeriodID", "Amount")
+        Assert.Equal({"R06 2030/07 ", "R06 2030/09 0.4"}, rows.Where(Function(r) r.StartsWith("R06 ")).ToArray())
+    End Sub
+
+    ' The project's result takes its revenue and cost lines of the period and leaves out the closing entries on 911.
+    <Fact>
+    Public Sub ProjectResult_TakesTheProjectsRevenueAndCostAndLeavesOutTheClosing()
+        Post("TGA-P1", "2030-10-07", "'131', 900, 0, '', 'TGAP1', '1'", "'5111', 0, 900, '', 'TGAP1', '1'", "'6421', 250, 0, '', 'TGAP1', '2'",
+             "'1111', 0, 250, '', 'TGAP1', '2'", "'6421', 99, 0, '', 'TGAP2', '3'", "'1111', 0, 99, '', 'TGAP2', '3'")
+        Post("TGA-P2", "2030-10-31", "'5111', 900, 0, '', 'TGAP1', '1'", "'911', 0, 900, '', 'TGAP1', '1'")
+        Dim screen = Session.Open("GA91")
+        Session.Find(Of AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date1 = #10/1/2030#
+        Session.Find(Of AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date2 = #10/31/2030#
+        Session.Find(Of AP_PrintListed)(screen, "AP_ProjListed").Text = "TGAP1"
+        Session.Press(screen, "btnGrid")
+        Assert.Equal({"5111 900 0 900", "6421 0 250 -250"}, Cells(Session.Find(Of GridView)(screen, "dgvView"), "AccountID", "Revenue", "Cost", "Profit"))
+    End Sub
+
+    ' A receivable account goes object by object: a debit balance to receivables (130), a credit one, an advance, to current
+    ' liabilities (310); a line's breakdown lists it by account and object.
+    <Fact>
+    Public Sub BalanceSheetLine_BreaksDownByAccountAndObjectEachOnItsSide()
+        Post("TGA-O1", "2030-11-08", "'131', 300, 0, 'TGAO1', '', '1'", "'5111', 0, 300, '', '', '1'", "'1111', 100, 0, '', '', '2'", "'131', 0, 100, 'TGAO2', '', '2'")
+        Dim screen = Session.Open("GA41")
+        Session.Find(Of AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date1 = #11/1/2030#
+        Session.Find(Of AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date2 = #11/30/2030#
+        Session.Press(screen, "btnGrid")
+        Dim objects = Function(code As String)
+                          Dim chk As New GA.GA_rptFReportBS_Chk With {.CodeID = code, .CodeName = code}
+                          chk.Show()
+                          Dim listed = Cells(Session.Find(Of GridView)(chk, "dgvDM"), "AccountID", "ObjectID", "Amount").Where(Function(r) r.Contains(" TGAO")).ToArray()
+                          chk.Close()
+                          Return listed
+                      End Function
+        Assert.Equal({"131 TGAO1 300"}, objects("130"))
+        Assert.Equal({"131 TGAO2 100"}, objects("310"))
+    End Sub
+
+    ' The voucher by offsets shares each debit over the credits of its offset.
+    <Fact>
+    Public Sub VoucherByOffsets_SharesEachDebitOverTheCreditsOfItsOffset()
+        Post("TGA-V2", "2030-12-09", "'6421', 1000, 0, '', '', '1'", "'1111', 0, 600, '', '', '1'", "'3311', 0, 400, '', '', '1'")
+        Exec("DELETE FROM CZ_tblSelectedList WHERE SessionID = 'TGA-V2'")
+        Exec("INSERT INTO CZ_tblSelectedList (SessionID, MRowID) VALUES ('TGA-V2', 'TGA-V2')")
+        Dim print As New GA.GA_prtEntry1
+        print.ParaFR.SessionID = "TGA-V2"
+        print.Show()
+        Session.Enter(print, "optGJ", "GJ2")
+        Session.Press(print, "btnPrint")
+        For Each f In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Name = "FR_frmMaster").ToArray()
+            f.Close()
+        Next
+        print.Close()
+        Assert.Equal({"6421 1111 600", "6421 3311 400"}, Rows("SELECT CONCAT(DebAcctID, ' ', CrdAcctID, ' ', CAST(BaseAmt AS SIGNED)) FROM `z" & JS_OutputName & "_GA_tmpEntryPair1` ORDER BY CrdAcctID"))
+    End Sub
+
+    ' The payroll fill: the salary by department on 642 against 334, what is withheld from 334 on the setup's account; kinds not ticked
+    ' stay out.
+    <Fact>
+    Public Sub PayrollLines_PostTheSalaryByDepartmentAndTheWithholdingsTicked()
+        Exec("DELETE FROM HS_tblSalary WHERE EmpRowID LIKE 'TGAE%'")
+        Exec("DELETE FROM HR_tblEmpJob WHERE EmpRowID LIKE 'TGAE%'")
+        Exec("INSERT INTO HS_tblSalary (PeriodID, EmpRowID, SalaryAmt, Allowance, InsurAmt, AmountPIT) VALUES ('2030/12', 'TGAE1', 1000, 100, 80, 10), ('2030/12', 'TGAE2', 2000, 0, 160, 0)")
+        Exec("INSERT INTO HR_tblEmpJob (RowID, EmpRowID, BranchID, DepartID, Date1) VALUES ('TGAJ1', 'TGAE1', 'CN01', 'TGAD1', '2030-01-01'), ('TGAJ2', 'TGAE2', 'CN01', 'TGAD2', '2030-01-01')")
+        Dim si = Rows("SELECT IFNULL(MAX(NULLIF(SIAcctID, '')), '3383') FROM HS_tblSetup")(0)
+        With JS_SVR
+            .SqlCmdType = CommandType.StoredProcedure
+            .SqlText = "GA_spEntryDetail_HRM"
+            .SqlParaClear()
+            .SqlParaAdd("@SessionID", "TGA")
+            .SqlParaAdd("@BranchID", "CN01")
+            .SqlParaAdd("@PeriodID", "2030/12")
+            For Each p In {"@IsSalary", "@IsAllowance", "@IsKPI", "@IsInsurance", "@IsUnion", "@IsPIT", "@IsDel"}
+                .SqlParaAdd(p, p = "@IsSalary" OrElse p = "@IsInsurance")
+            Next
+            Dim lines = .ReturnDataTable.Rows.Cast(Of DataRow).Select(Function(r) r!AccountID & " " & r!DebtObjID & " " & CDec(r!Debit).ToString("0") & " " & CDec(r!Credit).ToString("0")).ToArray()
+            Assert.Equal({"642 TGAD1 1000 0", "642 TGAD2 2000 0", "334  0 3000", "334  240 0", si & "  0 240"}, lines)
+        End With
+    End Sub
 End Class

@@ -56,6 +56,15 @@ BEGIN
                     WHERE t.FormID = f.FormID AND t.CodeID = f.CodeID AND t.Kind <> 'F'), 0) AS Acct2,
            CAST(0 AS DECIMAL(18,4)) AS Amount1, CAST(0 AS DECIMAL(18,4)) AS Amount2
       FROM GA_tblFReport f WHERE f.FormID = FormID;
+    DROP TEMPORARY TABLE IF EXISTS GA_tmpFDet;
+    CREATE TEMPORARY TABLE GA_tmpFDet AS
+    SELECT t.CodeID, b.AccountID, b.DebtObjID,
+           SUM(t.Sign * CASE t.Kind WHEN 'D' THEN GREATEST(b.Bal2, 0) WHEN 'C' THEN GREATEST(-b.Bal2, 0)
+                   WHEN 'K' THEN -b.Bal2 WHEN 'M' THEN -b.Bal2 WHEN 'O' THEN b.Open2 ELSE b.Bal2 END) AS Amount
+      FROM GA_tblFReportItem t JOIN GA_tmpFBal b ON IF(t.Kind = 'X', b.CFID = t.Ref AND b.AccountID LIKE '11%',
+           b.AccountID LIKE CONCAT(t.Ref, '%'))
+     WHERE t.FormID = FormID AND t.Kind <> 'F'
+     GROUP BY t.CodeID, b.AccountID, b.DebtObjID;
     DROP TEMPORARY TABLE IF EXISTS GA_tmpFBal;
     UPDATE GA_tmpFLine l SET l.Amount1 = l.Acct1, l.Amount2 = l.Acct2;
     -- A line adds lines that add lines: five passes carry the sums up five levels.
@@ -72,7 +81,7 @@ BEGIN
     DROP TEMPORARY TABLE IF EXISTS GA_tmpFPrev;
     DROP TEMPORARY TABLE IF EXISTS GA_tmpOut;
     CREATE TEMPORARY TABLE GA_tmpOut AS
-    SELECT f.CodeID, f.Content1, f.Content2, f.IsGroup, l.Amount1, l.Amount2, f.iRow
+    SELECT f.CodeID, f.Content1, f.Content2, f.IsGroup, l.Amount1, l.Amount2, l.Amount2 AS Amount, f.iRow
       FROM GA_tblFReport f JOIN GA_tmpFLine l ON l.CodeID = f.CodeID
      WHERE f.FormID = FormID ORDER BY f.iRow;
     DROP TEMPORARY TABLE IF EXISTS GA_tmpFLine;
@@ -87,6 +96,7 @@ BEGIN
     SET @GA_sql = CONCAT('CREATE OR REPLACE TABLE `z', REPLACE(CONCAT(IFNULL(OutputName, ''), '_GA_tmpFReportBS'), '`', '``'),
         '` AS SELECT o.* FROM GA_tmpOut o');
     PREPARE GA_stmt FROM @GA_sql; EXECUTE GA_stmt; DEALLOCATE PREPARE GA_stmt;
+    CALL GA_spFReport_Keep(OutputName, 'BS');
     CALL GA_spReport_Output(OutputName, 'FReportBS', IsReturn);
 END //
 
@@ -95,6 +105,7 @@ CREATE PROCEDURE GA_rptFReportPL(IN SessionID VARCHAR(20), IN PeriodID VARCHAR(1
     IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN iReport TINYINT, IN OutputName VARCHAR(100))
 BEGIN
     CALL GA_spFReport_Calc(IF(iReport = 2, 'PL15', 'PL20'), TRUE, Date1, DATE_SUB(Date1, INTERVAL 1 DAY), Date2, iData);
+    CALL GA_spFReport_Keep(OutputName, 'PL');
     CALL GA_spReport_Output(OutputName, 'FReportPL', IsReturn);
 END //
 
@@ -107,7 +118,51 @@ BEGIN
     SET @GA_sql = CONCAT('CREATE OR REPLACE TABLE `z', REPLACE(CONCAT(IFNULL(OutputName, ''), '_GA_tmpFReportCF'), '`', '``'),
         '` AS SELECT o.* FROM GA_tmpOut o');
     PREPARE GA_stmt FROM @GA_sql; EXECUTE GA_stmt; DEALLOCATE PREPARE GA_stmt;
+    CALL GA_spFReport_Keep(OutputName, 'CF');
     CALL GA_spReport_Output(OutputName, 'FReportCF', IsReturn);
+END //
+
+-- The terms of the last statement worked out (GA_tmpFDet: each line's amount by account and object) kept under the report's output
+-- name in z<OutputName>_GA_tmpFReport<Name>z for the breakdown of a line (GA_rptFReport<Name>_Chk).
+CREATE PROCEDURE GA_spFReport_Keep(IN OutputName VARCHAR(100), IN Name VARCHAR(10))
+BEGIN
+    SET @GA_sql = CONCAT('CREATE OR REPLACE TABLE `z', REPLACE(CONCAT(IFNULL(OutputName, ''), '_GA_tmpFReport', Name, 'z'), '`', '``'),
+        '` AS SELECT d.CodeID, d.AccountID, d.DebtObjID, d.Amount FROM GA_tmpFDet d WHERE d.Amount <> 0');
+    PREPARE GA_stmt FROM @GA_sql; EXECUTE GA_stmt; DEALLOCATE PREPARE GA_stmt;
+    DROP TEMPORARY TABLE IF EXISTS GA_tmpFDet;
+END //
+
+-- A line's amount by account (IsObject: by account and object) from what GA_spFReport_Keep kept under OutputName.
+CREATE PROCEDURE GA_spFReport_Line(IN Name VARCHAR(10), IN CodeID VARCHAR(10), IN OutputName VARCHAR(100), IN IsObject BOOLEAN)
+BEGIN
+    SET @GA_code = CodeID, @GA_obj = IsObject;
+    SET @GA_sql = CONCAT('SELECT z.AccountID, IFNULL(a.AccountName1, '''') AS AccountName1, IF(?, z.DebtObjID, '''') AS ObjectID, ',
+        'IFNULL(MAX(o.ObjectName1), '''') AS ObjectName1, SUM(z.Amount) AS Amount FROM `z',
+        REPLACE(CONCAT(IFNULL(OutputName, ''), '_GA_tmpFReport', Name, 'z'), '`', '``'), '` z ',
+        'LEFT JOIN CL_tblAccountList a ON a.AccountID = z.AccountID LEFT JOIN CL_tblObjectList o ON o.ObjectID = z.DebtObjID AND ? ',
+        'WHERE z.CodeID = ? GROUP BY z.AccountID, a.AccountName1, 3 HAVING SUM(z.Amount) <> 0 ORDER BY z.AccountID, 3');
+    PREPARE GA_stmt FROM @GA_sql; EXECUTE GA_stmt USING @GA_obj, @GA_obj, @GA_code; DEALLOCATE PREPARE GA_stmt;
+END //
+
+-- The balance sheet line's breakdown: by account (z1) and by account and object (z2).
+CREATE PROCEDURE GA_rptFReportBSz1(IN CodeID VARCHAR(10), IN OutputName VARCHAR(100))
+BEGIN
+    CALL GA_spFReport_Line('BS', CodeID, OutputName, FALSE);
+END //
+
+CREATE PROCEDURE GA_rptFReportBSz2(IN CodeID VARCHAR(10), IN OutputName VARCHAR(100))
+BEGIN
+    CALL GA_spFReport_Line('BS', CodeID, OutputName, TRUE);
+END //
+
+CREATE PROCEDURE GA_rptFReportPLz(IN CodeID VARCHAR(10), IN OutputName VARCHAR(100))
+BEGIN
+    CALL GA_spFReport_Line('PL', CodeID, OutputName, FALSE);
+END //
+
+CREATE PROCEDURE GA_rptFReportCFz(IN CodeID VARCHAR(10), IN OutputName VARCHAR(100))
+BEGIN
+    CALL GA_spFReport_Line('CF', CodeID, OutputName, FALSE);
 END //
 
 DELIMITER ;

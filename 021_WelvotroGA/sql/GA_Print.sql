@@ -24,6 +24,46 @@ BEGIN
     CALL GA_spReport_Output(OutputName, 'Entry', 0);
 END //
 
+-- The voucher by offset pairs (GJ2): each debit line of the entries picked under SessionID against the credit lines of its offset,
+-- the debit shared out over them by their credits; z<OutputName>_GA_tmpEntryPair1/2.
+CREATE PROCEDURE GA_prtEntry2(IN OffsetID VARCHAR(10), IN SessionID VARCHAR(20), IN OutputName VARCHAR(100))
+BEGIN
+    DROP TEMPORARY TABLE IF EXISTS GA_tmpOut;
+    CREATE TEMPORARY TABLE GA_tmpOut AS
+    SELECT e.MRowID, e.DocumentID, e.DocumentDate, e.Memo1, e.ObjectID, IFNULL(o.ObjectName1, '') AS ObjectName1, e.TransID,
+           b.iRow, b.OffsetID, b.AccountID AS DebAcctID, c.AccountID AS CrdAcctID, b.DebtObjID AS DebObjID, c.DebtObjID AS CrdObjID,
+           IF(b.Remark1 <> '', b.Remark1, e.Memo1) AS Remark1, ROUND(b.Debit * c.Credit / t.Credit, 0) AS BaseAmt
+      FROM GA_tblEntry e
+      JOIN CZ_tblSelectedList s ON s.SessionID = SessionID AND s.MRowID = e.MRowID
+      JOIN GA_tblEntryDetail b ON b.MRowID = e.MRowID AND b.SessionID = '' AND b.Debit <> 0
+      JOIN GA_tblEntryDetail c ON c.MRowID = e.MRowID AND c.SessionID = '' AND c.Credit <> 0 AND c.OffsetID = b.OffsetID
+      JOIN (SELECT d.MRowID, d.OffsetID, SUM(d.Credit) AS Credit FROM GA_tblEntryDetail d WHERE d.SessionID = '' GROUP BY d.MRowID, d.OffsetID) t
+        ON t.MRowID = e.MRowID AND t.OffsetID = b.OffsetID
+      LEFT JOIN CL_tblObjectList o ON o.ObjectID = e.ObjectID
+     WHERE IFNULL(OffsetID, '') = '' OR b.OffsetID = OffsetID
+     ORDER BY e.DocumentDate, e.DocumentID, b.iRow, c.iRow;
+    CALL GA_spReport_Output(OutputName, 'EntryPair', 0);
+END //
+
+-- The minutes of a debt set-off (GJ3): the lines of the entries picked under SessionID that carry an object (receivable against
+-- payable), each object's debit and credit and what is left after the set-off; z<OutputName>_GA_tmpEntryNet1/2.
+CREATE PROCEDURE GA_prtEntry3(IN SessionID VARCHAR(20), IN OutputName VARCHAR(100))
+BEGIN
+    DROP TEMPORARY TABLE IF EXISTS GA_tmpOut;
+    CREATE TEMPORARY TABLE GA_tmpOut AS
+    SELECT e.MRowID, e.DocumentID, e.DocumentDate, e.Memo1, d.DebtObjID AS ObjectID, IFNULL(o.ObjectName1, '') AS ObjectName1,
+           IFNULL(o.Address1, '') AS Address1, IFNULL(o.TaxCode, '') AS TaxCode, d.AccountID, IFNULL(a.AccountName1, '') AS AccountName1,
+           SUM(d.Debit) AS Debit, SUM(d.Credit) AS Credit, SUM(d.Debit - d.Credit) AS BaseAmt, MIN(d.iRow) AS iRow
+      FROM GA_tblEntry e
+      JOIN CZ_tblSelectedList s ON s.SessionID = SessionID AND s.MRowID = e.MRowID
+      JOIN GA_tblEntryDetail d ON d.MRowID = e.MRowID AND d.SessionID = '' AND d.DebtObjID <> ''
+      LEFT JOIN CL_tblObjectList o ON o.ObjectID = d.DebtObjID
+      LEFT JOIN CL_tblAccountList a ON a.AccountID = d.AccountID
+     GROUP BY e.MRowID, e.DocumentID, e.DocumentDate, e.Memo1, d.DebtObjID, o.ObjectName1, o.Address1, o.TaxCode, d.AccountID, a.AccountName1
+     ORDER BY e.DocumentDate, e.DocumentID, iRow;
+    CALL GA_spReport_Output(OutputName, 'EntryNet', 0);
+END //
+
 DELIMITER ;
 
 -- The VAT invoice of the vouchers picked under SessionID (the parts' InvVat print option, TransID the caller's kind): the invoice data

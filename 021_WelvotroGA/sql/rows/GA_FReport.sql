@@ -104,3 +104,20 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('GA43', 'Amount1', 'Amount1', N'Kỳ trước', 130, 2, 0, 'B', 4, 0, 0, 1),
 ('GA43', 'Amount2', 'Amount2', N'Kỳ này', 130, 2, 0, 'B', 5, 0, 0, 1),
 ('GA43', 'iRow', 'iRow', N'STT', 40, 1, 0, '', 6, 0, 0, 0);
+-- The forms of Decision 15 (the statements' option 2): the balance sheet's lines as BS20's, investment property (217) on its own line
+-- 240 and construction in progress (241) among the fixed assets; the income statement's as PL20's, selling and administrative
+-- expenses on lines 24 and 25.
+INSERT INTO GA_tblFReport (FormID, CodeID, Content1, Content2, IsGroup, iRow)
+SELECT 'BS15', f.CodeID, CASE f.CodeID WHEN '240' THEN N'III. Bất động sản đầu tư' WHEN '250' THEN N'IV. Các khoản đầu tư tài chính dài hạn'
+       WHEN '260' THEN N'V. Tài sản dài hạn khác' ELSE f.Content1 END, f.Content2, f.IsGroup, f.iRow
+  FROM GA_tblFReport f WHERE f.FormID = 'BS20';
+INSERT INTO GA_tblFReportItem (FormID, CodeID, Kind, Ref, Sign)
+SELECT 'BS15', t.CodeID, t.Kind, t.Ref, t.Sign FROM GA_tblFReportItem t WHERE t.FormID = 'BS20' AND t.CodeID <> '240'
+UNION ALL SELECT 'BS15', '220', 'N', '241', 1 UNION ALL SELECT 'BS15', '240', 'N', '217', 1;
+INSERT INTO GA_tblFReport (FormID, CodeID, Content1, Content2, IsGroup, iRow)
+SELECT 'PL15', CASE f.CodeID WHEN '25' THEN '24' WHEN '26' THEN '25' ELSE f.CodeID END, f.Content1, f.Content2, f.IsGroup, f.iRow
+  FROM GA_tblFReport f WHERE f.FormID = 'PL20';
+INSERT INTO GA_tblFReportItem (FormID, CodeID, Kind, Ref, Sign)
+SELECT 'PL15', CASE t.CodeID WHEN '25' THEN '24' WHEN '26' THEN '25' ELSE t.CodeID END, t.Kind,
+       IF(t.Kind = 'F', CASE t.Ref WHEN '25' THEN '24' WHEN '26' THEN '25' ELSE t.Ref END, t.Ref), t.Sign
+  FROM GA_tblFReportItem t WHERE t.FormID = 'PL20';
