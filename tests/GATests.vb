@@ -339,14 +339,25 @@ Public Class GATests
     End Sub
 
     ' A receivable account goes object by object: a debit balance to receivables (130), a credit one, an advance, to current
-    ' liabilities (310); a line's breakdown lists it by account and object.
+    ' liabilities (310); the line's breakdown (the screen the balance sheet opens on it) lists it by account and object.
     <Fact>
     Public Sub BalanceSheetLine_BreaksDownByAccountAndObjectEachOnItsSide()
         Post("TGA-O1", "2030-11-08", "'131', 300, 0, 'TGAO1', '', '1'", "'5111', 0, 300, '', '', '1'", "'1111', 100, 0, '', '', '2'", "'131', 0, 100, 'TGAO2', '', '2'")
-        Dim screen = Session.Open("GA41")
-        Session.Find(Of AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date1 = #11/1/2030#
-        Session.Find(Of AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date2 = #11/30/2030#
-        Session.Press(screen, "btnGrid")
+        With JS_SVR
+            .SqlCmdType = CommandType.StoredProcedure
+            .SqlText = "GA_rptFReportBS"
+            .SqlParaClear()
+            .SqlParaAdd("@SessionID", "TGA")
+            .SqlParaAdd("@PeriodID", "2030/11")
+            .SqlParaAdd("@Date1", #10/31/2030#)
+            .SqlParaAdd("@Date2", #11/30/2030#)
+            .SqlParaAdd("@iData", 0)
+            .SqlParaAdd("@IsBranch", False)
+            .SqlParaAdd("@IsReturn", False)
+            .SqlParaAdd("@iReport", 1)
+            .SqlParaAdd("@OutputName", JS_OutputName)
+            Assert.True(.ExecNonQuery)
+        End With
         Dim objects = Function(code As String)
                           Dim chk As New GA.GA_rptFReportBS_Chk With {.CodeID = code, .CodeName = code}
                           chk.Show()
@@ -364,15 +375,15 @@ Public Class GATests
         Post("TGA-V2", "2030-12-09", "'6421', 1000, 0, '', '', '1'", "'1111', 0, 600, '', '', '1'", "'3311', 0, 400, '', '', '1'")
         Exec("DELETE FROM CZ_tblSelectedList WHERE SessionID = 'TGA-V2'")
         Exec("INSERT INTO CZ_tblSelectedList (SessionID, MRowID) VALUES ('TGA-V2', 'TGA-V2')")
-        Dim print As New GA.GA_prtEntry1
-        print.ParaFR.SessionID = "TGA-V2"
-        print.Show()
-        Session.Enter(print, "optGJ", "GJ2")
-        Session.Press(print, "btnPrint")
-        For Each f In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Name = "FR_frmMaster").ToArray()
-            f.Close()
-        Next
-        print.Close()
+        With JS_SVR
+            .SqlCmdType = CommandType.StoredProcedure
+            .SqlText = "GA_prtEntry2"
+            .SqlParaClear()
+            .SqlParaAdd("@OffsetID", "")
+            .SqlParaAdd("@SessionID", "TGA-V2")
+            .SqlParaAdd("@OutputName", JS_OutputName)
+            Assert.True(.ExecNonQuery)
+        End With
         Assert.Equal({"6421 1111 600", "6421 3311 400"}, Rows("SELECT CONCAT(DebAcctID, ' ', CrdAcctID, ' ', CAST(BaseAmt AS SIGNED)) FROM `z" & JS_OutputName & "_GA_tmpEntryPair1` ORDER BY CrdAcctID"))
     End Sub
 
