@@ -194,4 +194,71 @@ Public Class FATests
         Assert.Equal("1200000 100000 100000 1100000 1000000 10", String.Join(" ", {"PreAmtA", "DepAmtA", "AlloAmtB", "BalAmtA", "BalAmtC", "BalLifeC"}.
                      Select(Function(c) CDec(rows.Rows(0)(c)).ToString("0"))))
     End Sub
+    ' A card placed in branch CN01, so the entry screens' asset pickers (BranchID3 <> '') list it; its accounts stand in the pickers'
+    ' chart of accounts.
+    Private Shared Sub PlacedCard(card As String, assetID As String)
+        Query("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('711', N'Thu nhập khác', 7), ('2141', N'Hao mòn', 7)")
+        NewCard(card, assetID)
+        Query("CALL FA_spAssetMove_Save('', '" & card & "', '2026-01-01', 'CN01', '', '', '', '', '', '', '', 'ADMIN', 2)")
+    End Sub
+
+    ' An entry screen (FA, FB): add, the first line by a click on the empty grid, an asset picked by its code (the picker fills the
+    ' card), save; the screen reloads the voucher's lines from the database: its number (an opening balance is an FA voucher marked FB)
+    ' and each line's asset, cost and depreciation.
+    Private Shared Function EntrySaved(code As String, assetID As String, faAmt As Integer, depAmt As Integer) As String
+        Dim screen = Session.Open(code)
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "cmbBranchID", "CN01")
+        Session.Enter(screen, "cmbiData", "1")
+        Session.Enter(screen, "txtMemo1", "Thử " & code)
+        Dim grid = Session.Find(Of GridView)(screen, "dgvDetail")
+        grid.GetType().GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(grid, {EventArgs.Empty})
+        grid.SetRowCellValue(0, "AssetID", assetID)
+        grid.SetRowCellValue(0, "FaAmt", faAmt) : grid.SetRowCellValue(0, "DepAmt", depAmt)
+        grid.SetRowCellValue(0, "OffFaAcctID", "711") : grid.SetRowCellValue(0, "OffDepAcctID", "711")
+        Using Session.Answer(DialogResult.OK)
+            Session.Press(screen, "btnSave")
+        End Using
+        Dim saved = CStr(Query("SELECT CONCAT(LEFT(DocumentID, 2), '/', SysID) FROM GA_tblEntry WHERE MRowID = '" & Session.Find(Of Control)(screen, "txtMRowID").Text & "'").Rows(0)(0)) & ":" & String.Concat(Enumerable.Range(0, grid.RowCount).
+            Select(Function(i) " " & grid.GetRowCellValue(i, "AssetID") & " " & CDec(grid.GetRowCellValue(i, "FaAmt")).ToString("0") & " " & CDec(grid.GetRowCellValue(i, "DepAmt")).ToString("0")))
+        screen.Close()
+        Return saved
+    End Function
+
+    <Fact>
+    Public Sub Adjust_SavesALinePickedByItsAssetCode_AndReloadsIt()
+        PlacedCard("TFB1", "TFB-01")
+        Assert.Equal("FA/: TFB-01 500000 0", EntrySaved("FA", "TFB-01", 500000, 0))
+    End Sub
+
+    <Fact>
+    Public Sub AssetBalance_SavesAnOpeningLine_AndReloadsIt()
+        PlacedCard("TFB2", "TFB-02")
+        Assert.Equal("FA/FB: TFB-02 2400000 400000", EntrySaved("FB", "TFB-02", 2400000, 400000))
+    End Sub
+
+    ' FP: the period's run lists each card's share; given an expense account, the lines are saved as one FA voucher marked Dep,
+    ' and a second run of the period leaves the card out.
+    <Fact>
+    Public Sub DepreciationScreen_RunsThePeriod_AndSavesItsLines()
+        PlacedCard("TFB3", "TFB-03")
+        Voucher("FB", PeriodStart().AddDays(-1), "TFB3", 1200000, 200000, 12, 2)
+        Dim screen = Session.Open("FP")
+        Session.Enter(screen, "cmbPeriodID", JS_PeriodID)
+        Session.Enter(screen, "cmbBranchID", "CN01")
+        Session.Press(screen, "btnAdd")
+        Dim grid = Session.Find(Of GridView)(screen, "dgvDetail")
+        For i = 0 To grid.RowCount - 1
+            grid.SetRowCellValue(i, "OffFaAcctID", "711")
+        Next
+        Using Session.Answer(DialogResult.OK)
+            Session.Press(screen, "btnSave")
+        End Using
+        screen.Close()
+        Dim saved = Query("SELECT e.SysID, d.DepAmt, d.DepLife FROM GA_tblEntry e JOIN FA_tblEntryDetail d ON d.MRowID = e.MRowID WHERE d.CardID = 'TFB3' AND e.DocumentDate >= '" & PeriodStart().ToString("yyyy-MM-dd") & "'")
+        Assert.Equal("Dep 100000 1", saved.Rows(0)(0) & " " & CDec(saved.Rows(0)(1)).ToString("0") & " " & saved.Rows(0)(2))
+        Dim again As New FA_clsAdjust With {.PeriodID = JS_PeriodID, .BranchID = "CN01", .iData = 1}
+        again.DetailDep()
+        Assert.Empty(again.DetailData.Select("CardID = 'TFB3'"))
+    End Sub
 End Class

@@ -59,15 +59,17 @@ BEGIN
            IF(b.FaLife - b.DepLife <= 1, b.FaAmt - b.DepAmt, ROUND((b.FaAmt - b.DepAmt) / (b.FaLife - b.DepLife), 0)) AS DepCost,
            IFNULL(m.ExpAcctID, '') AS OffFaAcctID, a.DepAcctID AS OffDepAcctID, IFNULL(m.ProjID, '') AS ProjID, IFNULL(m.JobID, '') AS JobID,
            IFNULL(m.CostID, '') AS CostID, CONCAT(N'Khấu hao ', a.AssetName1) AS Remark1, '' AS Remark2, 0 AS iRow,
-           1 AS IsProj1, 1 AS IsJob1, 1 AS IsCost1, 1 AS IsProj2, 1 AS IsJob2, 1 AS IsCost2
+           IFNULL(f.IsProj, 0) AS IsProj1, IFNULL(f.IsJob, 0) AS IsJob1, IFNULL(f.IsCost, 0) AS IsCost1,
+           IFNULL(p.IsProj, 0) AS IsProj2, IFNULL(p.IsJob, 0) AS IsJob2, IFNULL(p.IsCost, 0) AS IsCost2
       FROM FA_tmpBal b
       JOIN FA_tblAssetList a ON a.CardID = b.CardID
       LEFT JOIN FA_tblAssetMove m ON m.CardID = b.CardID AND m.MoveDate1 = (SELECT MAX(x.MoveDate1) FROM FA_tblAssetMove x WHERE x.CardID = b.CardID AND x.MoveDate1 <= vDate2)
+      LEFT JOIN CL_tblAccountList f ON f.AccountID = m.ExpAcctID LEFT JOIN CL_tblAccountList p ON p.AccountID = a.DepAcctID
      WHERE b.FaAmt - b.DepAmt > 0 AND b.FaLife > b.DepLife
        AND (a.DepDate IS NULL OR a.DepDate <= vDate2)
        AND NOT EXISTS (SELECT 1 FROM FA_tblAssetPause s WHERE s.CardID = b.CardID AND PeriodID BETWEEN s.PeriodID1 AND s.PeriodID2)
        AND NOT EXISTS (SELECT 1 FROM FA_tblEntryDetail d JOIN GA_tblEntry e ON e.MRowID = d.MRowID
-                        WHERE d.CardID = b.CardID AND d.SessionID = '' AND e.TransID = 'FP' AND e.DocumentDate BETWEEN vDate1 AND vDate2)
+                        WHERE d.CardID = b.CardID AND d.SessionID = '' AND (e.TransID = 'FP' OR e.SysID = 'Dep') AND e.DocumentDate BETWEEN vDate1 AND vDate2)
      ORDER BY a.AssetID;
     DROP TEMPORARY TABLE IF EXISTS FA_tmpBal;
 END //

@@ -157,8 +157,11 @@ BEGIN
            d.OrglAmtTax, d.BaseAmtTax, d.OrglAmtEcs, d.BaseAmtEcs, d.OrglAmtBefVat, d.BaseAmtBefVat, d.VatID, d.OrglAmtVat, d.BaseAmtVat,
            d.OrglAmtBefVat + d.OrglAmtVat AS OrglAmtAftVat, d.BaseAmtBefVat + d.BaseAmtVat AS BaseAmtAftVat,
            d.OffFaAcctID, d.OffDepAcctID, d.OffAcctID, d.SaleAcctID, d.ProjID, d.JobID, d.CostID, d.Remark1, d.Remark2, d.iRow,
-           1 AS IsProj1, 1 AS IsJob1, 1 AS IsCost1, 1 AS IsProj2, 1 AS IsJob2, 1 AS IsCost2
+           a.DepDate, IFNULL(a.FaAcctID, '') AS FaAcctID, IFNULL(a.DepAcctID, '') AS DepAcctID,
+           IFNULL(f.IsProj, 0) AS IsProj1, IFNULL(f.IsJob, 0) AS IsJob1, IFNULL(f.IsCost, 0) AS IsCost1,
+           IFNULL(p.IsProj, 0) AS IsProj2, IFNULL(p.IsJob, 0) AS IsJob2, IFNULL(p.IsCost, 0) AS IsCost2
       FROM FA_tblEntryDetail d LEFT JOIN FA_tblAssetList a ON a.CardID = d.CardID
+      LEFT JOIN CL_tblAccountList f ON f.AccountID = d.OffFaAcctID LEFT JOIN CL_tblAccountList p ON p.AccountID = d.OffDepAcctID
      WHERE (IFNULL(IsTemp, 0) = 0 AND d.MRowID = IFNULL(MRowID, '') AND d.SessionID = '')
         OR (IFNULL(IsTemp, 0) = 1 AND d.SessionID = IFNULL(MRowID, ''))
      ORDER BY d.iRow;
@@ -177,6 +180,8 @@ BEGIN
     DECLARE vID VARCHAR(20) DEFAULT IFNULL(RowID, '');
     IF vID = '' THEN SET vID = FA_fnNewID(); END IF;
     DELETE d FROM FA_tblEntryDetail d WHERE d.RowID = vID AND d.SessionID = SessionID;
+    -- The screens' open entry row (no asset picked yet) is not a line.
+    IF IFNULL(CardID, '') <> '' THEN
     INSERT INTO FA_tblEntryDetail (RowID, SessionID, CardID, InvQty, CostUnit, SellUnit, FaAmt, FaLife, DepAmt, DepLife, DepCost, OrglAmt,
         BaseAmt, PercentDis, OrglAmtDis, BaseAmtDis, OrglAmtTax, BaseAmtTax, OrglAmtEcs, BaseAmtEcs, OrglAmtBefVat, BaseAmtBefVat, VatID,
         OrglAmtVat, BaseAmtVat, OffFaAcctID, OffDepAcctID, OffAcctID, SaleAcctID, ProjID, JobID, CostID, Remark1, Remark2, iRow)
@@ -186,6 +191,7 @@ BEGIN
         IFNULL(OrglAmtEcs, 0), IFNULL(BaseAmtEcs, 0), IFNULL(OrglAmtBefVat, 0), IFNULL(BaseAmtBefVat, 0), IFNULL(VatID, ''),
         IFNULL(OrglAmtVat, 0), IFNULL(BaseAmtVat, 0), IFNULL(OffFaAcctID, ''), IFNULL(OffDepAcctID, ''), IFNULL(OffAcctID, ''),
         IFNULL(SaleAcctID, ''), IFNULL(ProjID, ''), IFNULL(JobID, ''), IFNULL(CostID, ''), IFNULL(Remark1, ''), IFNULL(Remark2, ''), IFNULL(iRow, 0));
+    END IF;
 END //
 
 -- The lines of an Excel sheet that AP_ImportExcel saved as z<OutputName>_<Table>, by asset code.

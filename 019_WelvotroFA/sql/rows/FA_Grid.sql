@@ -200,3 +200,14 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('FA71', 'BalAmtC', 'BalAmtC', N'Cuối kỳ', 100, 2, 0, 'n0', 19, 1, 0),
 ('FA71', 'BalLifeA', 'BalLifeA', N'Đầu kỳ', 100, 1, 0, 'n0', 20, 0, 0),
 ('FA71', 'BalLifeC', 'BalLifeC', N'Cuối kỳ', 100, 1, 0, 'n0', 21, 0, 0);
+
+-- The asset picker's columns (FA_cmbAssetList, ComboID AssetID): the code, then its name.
+INSERT INTO AP_tblCombo (ComboID, ColField, ColCaption, ColWidth, ColIndex) VALUES
+('AssetID', 'AssetID', N'Mã', 80, 0), ('AssetID', 'AssetName1', N'Tài sản', 200, 1);
+
+-- FA's vouchers stand in the general journal: the auto-number and the duplicate check look them up there.
+INSERT INTO AP_tblEntryMap (TransID, TblName, IDName, DateName) VALUES
+('FN', 'GA_tblEntry', 'DocumentID', 'DocumentDate'), ('FT', 'GA_tblEntry', 'DocumentID', 'DocumentDate'),
+('FA', 'GA_tblEntry', 'DocumentID', 'DocumentDate'), ('FB', 'GA_tblEntry', 'DocumentID', 'DocumentDate'),
+('FS', 'GA_tblEntry', 'DocumentID', 'DocumentDate'), ('FP', 'GA_tblEntry', 'DocumentID', 'DocumentDate'),
+('FE', 'GA_tblEntry', 'DocumentID', 'DocumentDate'), ('FC', 'GA_tblEntry', 'DocumentID', 'DocumentDate');
