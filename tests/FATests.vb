@@ -261,4 +261,27 @@ Public Class FATests
         again.DetailDep()
         Assert.Empty(again.DetailData.Select("CardID = 'TFB3'"))
     End Sub
+
+    ' FD: a prepaid cost listed in the period gets its allocation account and months on the screen, saves, and comes back with them.
+    <Fact>
+    Public Sub PreCostList_EditsAListedCost_SavesAndReloadsIt()
+        Query("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('642', N'Chi phí quản lý', 7)")
+        Query("DELETE FROM FA_tblPreCostList WHERE RowID = 'TFAP2'")
+        Query("INSERT INTO FA_tblPreCostList (RowID, BranchID, PeriodID, PreAcctID, AlloAcctID, PreAmt, PreLife, Remark1) VALUES ('TFAP2', 'CN01', '" & JS_PeriodID & "', '242', '', 600000, 0, N'Bảo hiểm')")
+        Dim screen = Session.Open("FD")
+        Session.Enter(screen, "cmbBranchID", "CN01")
+        Session.Press(screen, "btnData")
+        Session.Press(screen, "btnEdit")
+        Dim grid = Session.Find(Of GridView)(screen, "dgvList")
+        Dim row = Enumerable.Range(0, grid.RowCount).Single(Function(i) CStr(grid.GetRowCellValue(i, "RowID")) = "TFAP2")
+        grid.SetRowCellValue(row, "AlloAcctID", "642")
+        grid.SetRowCellValue(row, "PreLife", 6)
+        Using Session.Answer(DialogResult.OK)
+            Session.Press(screen, "btnSave")
+        End Using
+        row = Enumerable.Range(0, grid.RowCount).Single(Function(i) CStr(grid.GetRowCellValue(i, "RowID")) = "TFAP2")
+        Assert.Equal("642 6", grid.GetRowCellValue(row, "AlloAcctID") & " " & grid.GetRowCellValue(row, "PreLife"))
+        Assert.Equal("642", Query("SELECT AlloAcctID FROM FA_tblPreCostList WHERE RowID = 'TFAP2'").Rows(0)(0))
+        screen.Close()
+    End Sub
 End Class
