@@ -284,4 +284,35 @@ Public Class FATests
         Assert.Equal("642", Query("SELECT AlloAcctID FROM FA_tblPreCostList WHERE RowID = 'TFAP2'").Rows(0)(0))
         screen.Close()
     End Sub
+
+    ' FE: the picker (btnGet) offers each listed cost's month share; the picked lines save on the voucher.
+    <Fact>
+    Public Sub PreCostAllocation_PicksTheMonthsShare_AndSavesIt()
+        Query("DELETE FROM FA_tblPreCostAllo WHERE PreRowID = 'TFAP3'")
+        Query("DELETE FROM FA_tblPreCostList WHERE RowID = 'TFAP3'")
+        Query("INSERT INTO FA_tblPreCostList (RowID, BranchID, PeriodID, PreAcctID, AlloAcctID, PreAmt, PreLife, Remark1) VALUES ('TFAP3', 'CN01', '" & JS_PeriodID & "', '242', '642', 1200000, 12, N'Thuê văn phòng')")
+        Dim screen = Session.Open("FE")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "cmbBranchID", "CN01")
+        Session.Enter(screen, "cmbiData", "1")
+        Session.Enter(screen, "txtMemo1", "Phân bổ thử")
+        Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabDetail")
+        tabs.GetType().GetMethod("RaiseHeaderButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(tabs, {tabs.CustomHeaderButtons(0)})
+        Using picker As New Timer With {.Interval = 100}
+            AddHandler picker.Tick, Sub()
+                                        For Each f In Application.OpenForms.OfType(Of FA_frmPreCostAlloFE)().Where(Function(x) x.Modal).ToArray()
+                                            Session.Find(Of GridView)(f, "dgvList").SelectAll()
+                                            Session.Press(f, "btnOK")
+                                        Next
+                                    End Sub
+            picker.Start()
+            Session.Press(screen, "btnGet")
+        End Using
+        Using Session.Answer(DialogResult.OK)
+            Session.Press(screen, "btnSave")
+        End Using
+        screen.Close()
+        Dim saved = Query("SELECT e.TransID, a.AlloAmt FROM FA_tblPreCostAllo a JOIN GA_tblEntry e ON e.MRowID = a.MRowID WHERE a.PreRowID = 'TFAP3'")
+        Assert.Equal("FE 100000", saved.Rows(0)(0) & " " & CDec(saved.Rows(0)(1)).ToString("0"))
+    End Sub
 End Class
