@@ -315,4 +315,24 @@ Public Class FATests
         Dim saved = Query("SELECT e.TransID, a.AlloAmt FROM FA_tblPreCostAllo a JOIN GA_tblEntry e ON e.MRowID = a.MRowID WHERE a.PreRowID = 'TFAP3'")
         Assert.Equal("FE 100000", saved.Rows(0)(0) & " " & CDec(saved.Rows(0)(1)).ToString("0"))
     End Sub
+
+    ' FC: the period's run lists each listed cost's month share and saves them as one FE voucher marked FC.
+    <Fact>
+    Public Sub PreCostCalc_RunsThePeriod_AndSavesTheShares()
+        Query("DELETE FROM FA_tblPreCostAllo WHERE PreRowID = 'TFAP4'")
+        Query("DELETE FROM FA_tblPreCostList WHERE RowID = 'TFAP4'")
+        Query("INSERT INTO FA_tblPreCostList (RowID, BranchID, PeriodID, PreAcctID, AlloAcctID, PreAmt, PreLife, Remark1) VALUES ('TFAP4', 'CN01', '" & JS_PeriodID & "', '242', '642', 900000, 3, N'Công cụ')")
+        Dim screen = Session.Open("FC")
+        Session.Enter(screen, "cmbPeriodID", JS_PeriodID)
+        Session.Enter(screen, "cmbBranchID", "CN01")
+        Session.Enter(screen, "cmbiData", "1")
+        Session.Enter(screen, "txtMemo1", "Phân bổ tháng")
+        Session.Press(screen, "btnAdd")
+        Using Session.Answer(DialogResult.OK)
+            Session.Press(screen, "btnSave")
+        End Using
+        screen.Close()
+        Dim saved = Query("SELECT e.TransID, e.SysID, a.AlloAmt FROM FA_tblPreCostAllo a JOIN GA_tblEntry e ON e.MRowID = a.MRowID WHERE a.PreRowID = 'TFAP4'")
+        Assert.Equal("FE FC 300000", saved.Rows(0)(0) & " " & saved.Rows(0)(1) & " " & CDec(saved.Rows(0)(2)).ToString("0"))
+    End Sub
 End Class
