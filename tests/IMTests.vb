@@ -28,6 +28,7 @@ Public Class IMTests
 
     Private Shared Sub Clear()
         Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1, UMID1, Factor1, iItem) VALUES ('" & Item & "', 'Hàng chuyển thử', 'KG', 1, 1)")
+        Exec("INSERT IGNORE INTO CL_tblItemUM (UMID, UMName1) VALUES ('KG', 'Ki lô gam')")
         Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('" & Acct & "', 'Kho thử', 0)")
         Exec("INSERT IGNORE INTO CL_tblStoreList (StoreID, StoreName1) VALUES ('" & S1 & "', 'Kho một'), ('" & S2 & "', 'Kho hai')")
         Exec("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, IsCustomer) VALUES ('T9MO', 'Đối tượng thử', 1)")
@@ -40,7 +41,7 @@ Public Class IMTests
         For Each t In {"IM_tblEntryItem", "IM_tblMoveItem", "IM_tblRequireItem", "IM_tblRecordItem", "SM_tblOrderItem", "IM_tblSafetyStockItem"}
             Exec("DELETE FROM " & t & " WHERE ItemID = '" & Item & "'")
         Next
-        JS_dtAcct = Nothing : JS_dtStore = Nothing : JS_dtObject = Nothing : JS_dtItem = Nothing
+        JS_dtAcct = Nothing : JS_dtStore = Nothing : JS_dtObject = Nothing : JS_dtItem = Nothing : JS_dtUnit = Nothing
     End Sub
 
     ' A receipt (II) or issue (IE) of qty of the item in store at cost, dated day, saved as IM's voucher screen saves it.
@@ -291,5 +292,51 @@ Public Class IMTests
         Assert.Equal({Item & " 6 1 2 3"}, Report("IM_rpt42IStrial", cols, "", Today.AddDays(-1), Today, "%", "%", "%", "%", "%", "%", Item, "%", "%", 3, 0, 1, "T9M"))
         ' Made before the period: left out when only the requisitions made in it are asked for.
         Assert.Empty(Report("IM_rpt42IStrial", cols, "", Today.AddDays(-1), Today, "%", "%", "%", "%", "%", "%", Item, "%", "%", 2, 0, 1, "T9M"))
+    End Sub
+
+    <Fact>
+    Public Sub SafetyStock_EnteredOnItsScreen_RefusesAMinimumNotUnderItsMaximumAndComesBackOnReopen()
+        Clear()
+        Dim screen = Session.Open("IML")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "cmbStoreID", S1)
+        Session.Enter(screen, "txtMemo1", "Hạn mức thử")
+        Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
+        If lines.RowCount = 0 Then CType(screen, IM_frmSafetyStock).ItemAddRow()
+        lines.SetRowCellValue(0, "ItemID", Item)
+        lines.SetRowCellValue(0, "MinQty", 15D)
+        lines.SetRowCellValue(0, "MaxQty", 12D)
+        Using Session.Answer(DialogResult.Cancel)
+            Session.Press(screen, "btnSave")
+            Assert.Equal(2, CType(screen, JS_Form).iStatus)
+            Assert.NotEmpty(lines.GetDataRow(0).GetColumnError("MinQty"))
+            lines.SetRowCellValue(0, "MinQty", 10D)
+            Session.Press(screen, "btnSave")
+        End Using
+        Assert.Equal(1, CType(screen, JS_Form).iStatus)
+        Assert.Equal({"10 12"}, Rows("SELECT CONCAT(CAST(MinQty AS SIGNED), ' ', CAST(MaxQty AS SIGNED)) FROM IM_tblSafetyStockItem WHERE ItemID = '" & Item & "'"))
+        Dim list = Session.Find(Of GridView)(Session.Open("IML"), "dgvList")
+        Assert.Contains("Hạn mức thử", Enumerable.Range(0, list.RowCount).Select(Function(i) CStr(list.GetRowCellValue(i, "Memo1"))))
+    End Sub
+
+    <Fact>
+    Public Sub Margin_KeepsAFactorOnlyWhenItIsZeroOrMoreOrMinusOne()
+        Exec("INSERT IGNORE INTO CL_tblItemGrp (ItemGrpID, ItemGrpName1) VALUES ('T9MG', 'Nhóm thử')")
+        Exec("DELETE FROM IM_tblMargin WHERE ItemGrpID = 'T9MG'")
+        Dim screen = Session.Open("IMZM")
+        Session.Press(screen, "btnEdit")
+        Dim grid = Session.Find(Of GridView)(screen, "dgbList")
+        Dim row = Enumerable.Range(0, grid.RowCount).Single(Function(i) CStr(grid.GetRowCellValue(i, "ItemGrpID")) = "T9MG")
+        grid.SetRowCellValue(row, "Factor2", -0.5D)
+        grid.SetRowCellValue(row, "Factor3", -1D)
+        Using Session.Answer(DialogResult.Cancel)
+            Session.Press(screen, "btnSave")
+            Assert.Empty(Rows("SELECT ItemGrpID FROM IM_tblMargin WHERE ItemGrpID = 'T9MG'"))
+            grid.SetRowCellValue(row, "Factor2", 1.05D)
+            Session.Press(screen, "btnSave")
+        End Using
+        grid = Session.Find(Of GridView)(Session.Open("IMZM"), "dgbList")
+        row = Enumerable.Range(0, grid.RowCount).Single(Function(i) CStr(grid.GetRowCellValue(i, "ItemGrpID")) = "T9MG")
+        Assert.Equal({1.05D, -1D}, {CDec(grid.GetRowCellValue(row, "Factor2")), CDec(grid.GetRowCellValue(row, "Factor3"))})
     End Sub
 End Class
