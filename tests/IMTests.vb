@@ -339,4 +339,34 @@ Public Class IMTests
         row = Enumerable.Range(0, grid.RowCount).Single(Function(i) CStr(grid.GetRowCellValue(i, "ItemGrpID")) = "T9MG")
         Assert.Equal({1.05D, -1D}, {CDec(grid.GetRowCellValue(row, "Factor2")), CDec(grid.GetRowCellValue(row, "Factor3"))})
     End Sub
+
+    <Fact>
+    Public Sub Adjustment_EnteredOnItsScreen_TakesOneItemOutAndAnotherInAndComesBackOnReopen()
+        Clear()
+        Exec("INSERT IGNORE INTO CL_tblItemIEMode (IEModeID, IEModeName1, iIEMode, TransID, OffAcctID) VALUES ('T9MA2', 'Xuất điều chỉnh', 2, 'IA', '" & Acct & "'), ('T9MA1', 'Nhập điều chỉnh', 1, 'IA', '" & Acct & "')")
+        Stock("II", S1, 10D, 1000D, Today)
+        Dim screen = Session.Open("IA")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "slkObjectID", "T9MO")
+        Session.Enter(screen, "slkIEmodeID1", "T9MA2")
+        Session.Enter(screen, "slkIEmodeID2", "T9MA1")
+        Session.Enter(screen, "txtMemo1", "Điều chỉnh thử")
+        Session.Enter(screen, "txtDocumentID", "T9MA" & Now.Ticks Mod 100000)
+        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(screen, {New KeyEventArgs(Keys.F8)})
+        Dim out = Session.Find(Of GridView)(screen, "dgvExp"), into = Session.Find(Of GridView)(screen, "dgvImp")
+        GetType(DevExpress.XtraGrid.Views.Base.BaseView).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(into, {EventArgs.Empty})
+        For Each line In {out, into}
+            line.SetRowCellValue(0, "ItemID", Item)
+            line.SetRowCellValue(0, "StoreID", If(line Is out, S1, S2))
+            line.SetRowCellValue(0, "IvmAcctID", Acct)
+            line.SetRowCellValue(0, "QtyUM1", 3D)
+        Next
+        Using Session.Answer(DialogResult.Cancel)
+            Session.Press(screen, "btnSave")
+        End Using
+        Assert.Equal(1, CType(screen, JS_Form).iStatus)
+        Assert.Equal({7D, 3D}, {Bal(S1), Bal(S2)})
+        Dim list = Session.Find(Of GridView)(Session.Open("IA"), "dgvList")
+        Assert.Contains("Điều chỉnh thử", Enumerable.Range(0, list.RowCount).Select(Function(i) CStr(list.GetRowCellValue(i, "Memo1"))))
+    End Sub
 End Class

@@ -153,6 +153,8 @@ Namespace DevExpress.XtraGrid.Views.Base
             End Get
         End Property
 
+        Private Shared ReadOnly s_rowPredicate As Reflection.PropertyInfo = GetType(DataView).GetProperty("RowPredicate", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+
         Private Sub BuildList()
             If m_bindingList IsNot Nothing Then RemoveHandler m_bindingList.ListChanged, AddressOf List_Changed
             ' The view made on the old table is let go once the grid shows the new rows (BindGrid).
@@ -179,6 +181,9 @@ Namespace DevExpress.XtraGrid.Views.Base
             ElseIf TypeOf src Is DataView Then
                 Dim v As DataView = CType(src, DataView)
                 m_dv = New DataView(v.Table, v.RowFilter, v.Sort, v.RowStateFilter)
+                ' A view that picks its rows by a query (AsDataView) keeps that query in the copy.
+                Dim query = If(s_rowPredicate Is Nothing, Nothing, s_rowPredicate.GetValue(v))
+                If query IsNot Nothing Then s_rowPredicate.SetValue(m_dv, query)
                 m_baseFilter = v.RowFilter : m_baseSort = v.Sort
             ElseIf TypeOf src Is BindingSource Then
                 Dim bs As BindingSource = CType(src, BindingSource)
