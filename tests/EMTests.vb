@@ -1,4 +1,4 @@
-Imports Welvotro.EM
+﻿Imports Welvotro.EM
 
 <Collection("Program")>
 Public Class EMTests
@@ -144,7 +144,7 @@ Public Class EMTests
     End Sub
 
     ''' <summary>A report of EM_rptMaster's screen run for Date1..Date2: the rows it wrote where its pivot and print read them.</summary>
-    Private Shared Function Report(Of T As {EM_rptMaster, New})(d1 As String, d2 As String, cols As String) As String()
+    Private Shared Function Report(Of T As {EM_rptMaster, New})(d1 As String, d2 As String, cols As String, Optional machines As String = "T9A%") As String()
         Dim screen As New T
         screen.ParaFR = New JS_ParaFR With {.BranchID = JS_BranchID, .Date1 = CDate(d1), .Date2 = CDate(d2), .IsReturn = False}
         Assert.True(screen.RunSP())
@@ -152,7 +152,7 @@ Public Class EMTests
         Dim found As DataTable
         With JS_SVR
             .SqlCmdType = CommandType.Text
-            .SqlText = "SELECT CONCAT_WS('|', " & cols & ") FROM [z" & JS_OutputName & "_" & GetType(T).Name & "] WHERE MachineID LIKE 'T9A%'"
+            .SqlText = "SELECT CONCAT_WS('|', " & cols & ") FROM [z" & JS_OutputName & "_" & GetType(T).Name & "] WHERE MachineID LIKE '" & machines & "'"
             .SqlParaClear()
             found = .ReturnDataTable
         End With
@@ -189,7 +189,7 @@ Public Class EMTests
              "('T9A2', '2025-03-20', 4), ('T9A2', '2025-04-01', 9)")
         Exec("INSERT INTO EM_tblResult (MRowID, ResultID, ResultDate, MachineID) VALUES ('T9AL1', 'T9AL1', '2025-02-01', 'T9A2'), " &
              "('T9AL2', 'T9AL2', '2025-03-15', 'T9A2'), ('T9AL3', 'T9AL3', '2025-04-03', 'T9A2')")
-        Assert.Equal({"T9A2|12.00|17.00|1|2025-03-15"}, Report(Of EM_rptLifetime)("2025-03-01", "2025-03-31", "MachineID, RunHour, RunHourTotal, iResult, LastResultDate"))
+        Assert.Equal({"T9A2|12.00|17.00|1|2025-03-15"}, Report(Of EM_rptLifetime)("2025-03-01", "2025-03-31", "MachineID, RunHour, RunHourTotal, iResult, LastResultDate", "T9A2"))
     End Sub
 
     <Fact>
@@ -198,5 +198,34 @@ Public Class EMTests
         Session.Press(screen, "btnAdd")
         Assert.Equal("Đang mở", Session.Find(Of Control)(screen, "txtiClosedName").Text)
         Assert.Equal(JS_BranchID, Session.Find(Of Control)(screen, "cmbBranchID").Text)
+    End Sub
+
+    <Fact>
+    Public Sub Plan_SavedOnItsScreenReopensWithItsLines()
+        Exec("DELETE FROM EM_tblMasterDetail WHERE MRowID IN (SELECT MRowID FROM EM_tblMaster WHERE DepartID = 'T9ED')")
+        Exec("DELETE FROM EM_tblMaster WHERE DepartID = 'T9ED'")
+        Exec("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, IsDepartment) VALUES ('T9ED', 'Tổ bảo trì thử', 1)")
+        Exec("INSERT IGNORE INTO EM_tblCategory (MacCateID, MacCateName1, IsMaint) VALUES ('T9EC', 'Máy bảo trì thử', 1)")
+        Exec("INSERT IGNORE INTO EM_tblModel (ModelID, ModelName1, MacCateID) VALUES ('T9EMD', 'Model thử', 'T9EC')")
+        Exec("INSERT IGNORE INTO EM_tblMachine (MachineID, MachineName1, ModelID) VALUES ('T9E1', 'Máy E1', 'T9EMD')")
+        Exec("INSERT IGNORE INTO EM_tblWork (WorkID, WorkName1) VALUES ('T9EW', 'Tra dầu')")
+        JS_dtObject = Nothing
+        Dim d1 = CDate(Value("SELECT Date1 FROM AD_tblPeriodList WHERE PeriodID = '" & JS_PeriodID & "'"))
+        Dim screen = Session.Open("EM")
+        Using Session.Answer(DialogResult.OK)
+            Session.Press(screen, "btnAdd")
+            Session.Enter(screen, "slkDepartID", "T9ED")
+            Session.Enter(screen, "cmbPeriodic", "M")
+            Session.Enter(screen, "cmbPeriodID", JS_PeriodID)
+            Session.Enter(screen, "txtMemo1", "Kế hoạch thử")
+            ListOf(Of EM_clsMaster)(screen).DetailNew()
+            Dim lines = Session.Find(Of JS_GridView)(screen, "dgvDetail")
+            lines.SetRowCellValue(0, "MachineID", "T9E1") : lines.SetRowCellValue(0, "WorkID", "T9EW") : lines.SetRowCellValue(0, "PlanDate", d1.AddDays(2))
+            Session.Press(screen, "btnSave")
+        End Using
+        Assert.Equal(d1.AddDays(2), CDate(Value("SELECT d.PlanDate FROM EM_tblMaster m JOIN EM_tblMasterDetail d ON d.MRowID = m.MRowID AND d.SessionID = '' " &
+                                                "WHERE m.DepartID = 'T9ED' AND d.MachineID = 'T9E1' AND d.WorkID = 'T9EW'")))
+        Dim again = ListOf(Of EM_clsMaster)(Session.Open("EM"))
+        Assert.Contains(again.ListData.Rows.Cast(Of DataRow), Function(r) CStr(r("DepartID")) = "T9ED")
     End Sub
 End Class
