@@ -228,4 +228,61 @@ Public Class EMTests
         Dim again = ListOf(Of EM_clsMaster)(Session.Open("EM"))
         Assert.Contains(again.ListData.Rows.Cast(Of DataRow), Function(r) CStr(r("DepartID")) = "T9ED")
     End Sub
+
+    <Fact>
+    Public Sub Order_SavedOnItsScreenWithItsMachineReopens()
+        Exec("DELETE FROM EM_tblOrderMac WHERE MachineID = 'T9E2'")
+        Exec("DELETE FROM EM_tblOrder WHERE StaffID = 'T9ES'")
+        Exec("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, IsDepartment, IsEmployee) VALUES ('T9ED2', 'Tổ bảo trì 2', 1, 0), ('T9ES', 'Thợ thử', 0, 1)")
+        Exec("INSERT IGNORE INTO EM_tblCategory (MacCateID, MacCateName1, IsMaint) VALUES ('T9EC', 'Máy bảo trì thử', 1)")
+        Exec("INSERT IGNORE INTO EM_tblModel (ModelID, ModelName1, MacCateID) VALUES ('T9EM2', 'Model 2', 'T9EC')")
+        Exec("INSERT IGNORE INTO EM_tblMachine (MachineID, MachineName1, ModelID) VALUES ('T9E2', 'Máy E2', 'T9EM2')")
+        JS_dtObject = Nothing
+        Dim screen = Session.Open("EO")
+        Using Session.Answer(DialogResult.OK)
+            Session.Press(screen, "btnAdd")
+            Session.Enter(screen, "slkObjectID", "T9ED2")
+            Session.Enter(screen, "slkModelID", "T9EM2")
+            Session.Enter(screen, "txtWorkID", "T9W2")
+            Session.Enter(screen, "slkStaffID", "T9ES")
+            Session.Enter(screen, "txtMemo1", "Lệnh thử")
+            Dim order = ListOf(Of EM_clsOrder)(screen)
+            order.DetailNew()
+            order.MacNew()
+            Dim macs = Session.Find(Of JS_GridView)(screen, "dgvMac")
+            macs.SetRowCellValue(0, "MachineID", "T9E2")
+            macs.SetRowCellValue(0, "WorkDate", Session.Find(Of JS_DateEdit)(screen, "cldOrderDate").DateTime)
+            Session.Press(screen, "btnSave")
+        End Using
+        Assert.Equal("T9W2", Value("SELECT o.WorkID FROM EM_tblOrder o JOIN EM_tblOrderMac a ON a.MRowID = o.MRowID AND a.SessionID = '' " &
+                                   "WHERE o.StaffID = 'T9ES' AND o.DepartID = 'T9ED2' AND a.MachineID = 'T9E2' AND o.ModelID = 'T9EM2'"))
+        Dim again = ListOf(Of EM_clsOrder)(Session.Open("EO"))
+        Assert.Contains(again.ListData.Rows.Cast(Of DataRow), Function(r) CStr(r("StaffID")) = "T9ES")
+    End Sub
+
+    <Fact>
+    Public Sub Result_SavedOnItsScreenForAnOrdersMachineReopens()
+        Exec("DELETE FROM EM_tblResult WHERE MachineID = 'T9E3'")
+        Exec("INSERT IGNORE INTO EM_tblCategory (MacCateID, MacCateName1, IsMaint) VALUES ('T9EC', 'Máy bảo trì thử', 1)")
+        Exec("INSERT IGNORE INTO EM_tblModel (ModelID, ModelName1, MacCateID) VALUES ('T9EM3', 'Model 3', 'T9EC')")
+        Exec("INSERT IGNORE INTO EM_tblMachine (MachineID, MachineName1, ModelID) VALUES ('T9E3', 'Máy E3', 'T9EM3')")
+        Exec("INSERT IGNORE INTO EM_tblOrder (MRowID, OrderID, WorkID, ModelID) VALUES ('T9EO3', 'T9EO3', 'T9W3', 'T9EM3')")
+        Dim screen = Session.Open("ER")
+        Using Session.Answer(DialogResult.OK)
+            Session.Press(screen, "btnAdd")
+            Session.Enter(screen, "slkModelID", "T9EM3")
+            Session.Enter(screen, "txtMachineID", "T9E3")
+            Session.Enter(screen, "txtEOmRowID", "T9EO3")
+            Session.Enter(screen, "cmbiResult", "1")
+            Session.Enter(screen, "txtMemo1", "Kết quả thử")
+            Dim lines = ListOf(Of EM_clsResult)(screen).DetailData
+            Dim line = lines.NewRow()
+            JS_FixNull(line)
+            lines.Rows.Add(line)
+            Session.Press(screen, "btnSave")
+        End Using
+        Assert.Equal(1, CInt(Value("SELECT iResult FROM EM_tblResult WHERE MachineID = 'T9E3' AND EOMRowID = 'T9EO3'")))
+        Dim again = ListOf(Of EM_clsResult)(Session.Open("ER"))
+        Assert.Contains(again.ListData.Rows.Cast(Of DataRow), Function(r) CStr(r("MachineID")) = "T9E3")
+    End Sub
 End Class
