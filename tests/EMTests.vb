@@ -193,14 +193,6 @@ Public Class EMTests
     End Sub
 
     <Fact>
-    Public Sub Order_AddedOnItsScreenStartsOpen()
-        Dim screen = Session.Open("EO")
-        Session.Press(screen, "btnAdd")
-        Assert.Equal("Đang mở", Session.Find(Of Control)(screen, "txtiClosedName").Text)
-        Assert.Equal(JS_BranchID, Session.Find(Of Control)(screen, "cmbBranchID").Text)
-    End Sub
-
-    <Fact>
     Public Sub Plan_SavedOnItsScreenReopensWithItsLines()
         Exec("DELETE FROM EM_tblMasterDetail WHERE MRowID IN (SELECT MRowID FROM EM_tblMaster WHERE DepartID = 'T9ED')")
         Exec("DELETE FROM EM_tblMaster WHERE DepartID = 'T9ED'")
@@ -241,6 +233,9 @@ Public Class EMTests
         Dim screen = Session.Open("EO")
         Using Session.Answer(DialogResult.OK)
             Session.Press(screen, "btnAdd")
+            ' A new order starts open, in the user's branch.
+            Assert.Equal("Đang mở", Session.Find(Of Control)(screen, "txtiClosedName").Text)
+            Assert.Equal(JS_BranchID, Session.Find(Of Control)(screen, "cmbBranchID").Text)
             Session.Enter(screen, "slkObjectID", "T9ED2")
             Session.Enter(screen, "slkModelID", "T9EM2")
             Session.Enter(screen, "txtWorkID", "T9W2")
