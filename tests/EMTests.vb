@@ -1,4 +1,4 @@
-Imports Welvotro.EM
+﻿Imports Welvotro.EM
 
 <Collection("Program")>
 Public Class EMTests
@@ -144,7 +144,7 @@ Public Class EMTests
     End Sub
 
     ''' <summary>A report of EM_rptMaster's screen run for Date1..Date2: the rows it wrote where its pivot and print read them.</summary>
-    Private Shared Function Report(Of T As {EM_rptMaster, New})(d1 As String, d2 As String, cols As String) As String()
+    Private Shared Function Report(Of T As {EM_rptMaster, New})(d1 As String, d2 As String, cols As String, Optional machines As String = "T9A%") As String()
         Dim screen As New T
         screen.ParaFR = New JS_ParaFR With {.BranchID = JS_BranchID, .Date1 = CDate(d1), .Date2 = CDate(d2), .IsReturn = False}
         Assert.True(screen.RunSP())
@@ -152,7 +152,7 @@ Public Class EMTests
         Dim found As DataTable
         With JS_SVR
             .SqlCmdType = CommandType.Text
-            .SqlText = "SELECT CONCAT_WS('|', " & cols & ") FROM [z" & JS_OutputName & "_" & GetType(T).Name & "] WHERE MachineID LIKE 'T9A%'"
+            .SqlText = "SELECT CONCAT_WS('|', " & cols & ") FROM [z" & JS_OutputName & "_" & GetType(T).Name & "] WHERE MachineID LIKE '" & machines & "'"
             .SqlParaClear()
             found = .ReturnDataTable
         End With
@@ -189,14 +189,95 @@ Public Class EMTests
              "('T9A2', '2025-03-20', 4), ('T9A2', '2025-04-01', 9)")
         Exec("INSERT INTO EM_tblResult (MRowID, ResultID, ResultDate, MachineID) VALUES ('T9AL1', 'T9AL1', '2025-02-01', 'T9A2'), " &
              "('T9AL2', 'T9AL2', '2025-03-15', 'T9A2'), ('T9AL3', 'T9AL3', '2025-04-03', 'T9A2')")
-        Assert.Equal({"T9A2|12.00|17.00|1|2025-03-15"}, Report(Of EM_rptLifetime)("2025-03-01", "2025-03-31", "MachineID, RunHour, RunHourTotal, iResult, LastResultDate"))
+        Assert.Equal({"T9A2|12.00|17.00|1|2025-03-15"}, Report(Of EM_rptLifetime)("2025-03-01", "2025-03-31", "MachineID, RunHour, RunHourTotal, iResult, LastResultDate", "T9A2"))
     End Sub
 
     <Fact>
-    Public Sub Order_AddedOnItsScreenStartsOpen()
+    Public Sub Plan_SavedOnItsScreenReopensWithItsLines()
+        Exec("DELETE FROM EM_tblMasterDetail WHERE MRowID IN (SELECT MRowID FROM EM_tblMaster WHERE DepartID = 'T9ED')")
+        Exec("DELETE FROM EM_tblMaster WHERE DepartID = 'T9ED'")
+        Exec("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, IsDepartment) VALUES ('T9ED', 'Tổ bảo trì thử', 1)")
+        Exec("INSERT IGNORE INTO EM_tblCategory (MacCateID, MacCateName1, IsMaint) VALUES ('T9EC', 'Máy bảo trì thử', 1)")
+        Exec("INSERT IGNORE INTO EM_tblModel (ModelID, ModelName1, MacCateID) VALUES ('T9EMD', 'Model thử', 'T9EC')")
+        Exec("INSERT IGNORE INTO EM_tblMachine (MachineID, MachineName1, ModelID) VALUES ('T9E1', 'Máy E1', 'T9EMD')")
+        Exec("INSERT IGNORE INTO EM_tblWork (WorkID, WorkName1) VALUES ('T9EW', 'Tra dầu')")
+        JS_dtObject = Nothing
+        Dim d1 = CDate(Value("SELECT Date1 FROM AD_tblPeriodList WHERE PeriodID = '" & JS_PeriodID & "'"))
+        Dim screen = Session.Open("EM")
+        Using Session.Answer(DialogResult.OK)
+            Session.Press(screen, "btnAdd")
+            Session.Enter(screen, "slkDepartID", "T9ED")
+            Session.Enter(screen, "cmbPeriodic", "M")
+            Session.Enter(screen, "cmbPeriodID", JS_PeriodID)
+            Session.Enter(screen, "txtMemo1", "Kế hoạch thử")
+            ListOf(Of EM_clsMaster)(screen).DetailNew()
+            Dim lines = Session.Find(Of JS_GridView)(screen, "dgvDetail")
+            lines.SetRowCellValue(0, "MachineID", "T9E1") : lines.SetRowCellValue(0, "WorkID", "T9EW") : lines.SetRowCellValue(0, "PlanDate", d1.AddDays(2))
+            Session.Press(screen, "btnSave")
+        End Using
+        Assert.Equal(d1.AddDays(2), CDate(Value("SELECT d.PlanDate FROM EM_tblMaster m JOIN EM_tblMasterDetail d ON d.MRowID = m.MRowID AND d.SessionID = '' " &
+                                                "WHERE m.DepartID = 'T9ED' AND d.MachineID = 'T9E1' AND d.WorkID = 'T9EW'")))
+        Dim again = ListOf(Of EM_clsMaster)(Session.Open("EM"))
+        Assert.Contains(again.ListData.Rows.Cast(Of DataRow), Function(r) CStr(r("DepartID")) = "T9ED")
+    End Sub
+
+    <Fact>
+    Public Sub Order_SavedOnItsScreenWithItsMachineReopens()
+        Exec("DELETE FROM EM_tblOrderMac WHERE MachineID = 'T9E2'")
+        Exec("DELETE FROM EM_tblOrder WHERE StaffID = 'T9ES'")
+        Exec("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, IsDepartment, IsEmployee) VALUES ('T9ED2', 'Tổ bảo trì 2', 1, 0), ('T9ES', 'Thợ thử', 0, 1)")
+        Exec("INSERT IGNORE INTO EM_tblCategory (MacCateID, MacCateName1, IsMaint) VALUES ('T9EC', 'Máy bảo trì thử', 1)")
+        Exec("INSERT IGNORE INTO EM_tblModel (ModelID, ModelName1, MacCateID) VALUES ('T9EM2', 'Model 2', 'T9EC')")
+        Exec("INSERT IGNORE INTO EM_tblMachine (MachineID, MachineName1, ModelID) VALUES ('T9E2', 'Máy E2', 'T9EM2')")
+        JS_dtObject = Nothing
         Dim screen = Session.Open("EO")
-        Session.Press(screen, "btnAdd")
-        Assert.Equal("Đang mở", Session.Find(Of Control)(screen, "txtiClosedName").Text)
-        Assert.Equal(JS_BranchID, Session.Find(Of Control)(screen, "cmbBranchID").Text)
+        Using Session.Answer(DialogResult.OK)
+            Session.Press(screen, "btnAdd")
+            ' A new order starts open, in the user's branch.
+            Assert.Equal("Đang mở", Session.Find(Of Control)(screen, "txtiClosedName").Text)
+            Assert.Equal(JS_BranchID, Session.Find(Of Control)(screen, "cmbBranchID").Text)
+            Session.Enter(screen, "slkObjectID", "T9ED2")
+            Session.Enter(screen, "slkModelID", "T9EM2")
+            Session.Enter(screen, "txtWorkID", "T9W2")
+            Session.Enter(screen, "slkStaffID", "T9ES")
+            Session.Enter(screen, "txtMemo1", "Lệnh thử")
+            Dim order = ListOf(Of EM_clsOrder)(screen)
+            order.DetailNew()
+            order.MacNew()
+            Dim macs = Session.Find(Of JS_GridView)(screen, "dgvMac")
+            macs.SetRowCellValue(0, "MachineID", "T9E2")
+            macs.SetRowCellValue(0, "WorkDate", Session.Find(Of JS_DateEdit)(screen, "cldOrderDate").DateTime)
+            Session.Press(screen, "btnSave")
+        End Using
+        Assert.Equal("T9W2", Value("SELECT o.WorkID FROM EM_tblOrder o JOIN EM_tblOrderMac a ON a.MRowID = o.MRowID AND a.SessionID = '' " &
+                                   "WHERE o.StaffID = 'T9ES' AND o.DepartID = 'T9ED2' AND a.MachineID = 'T9E2' AND o.ModelID = 'T9EM2'"))
+        Dim again = ListOf(Of EM_clsOrder)(Session.Open("EO"))
+        Assert.Contains(again.ListData.Rows.Cast(Of DataRow), Function(r) CStr(r("StaffID")) = "T9ES")
+    End Sub
+
+    <Fact>
+    Public Sub Result_SavedOnItsScreenForAnOrdersMachineReopens()
+        Exec("DELETE FROM EM_tblResult WHERE MachineID = 'T9E3'")
+        Exec("INSERT IGNORE INTO EM_tblCategory (MacCateID, MacCateName1, IsMaint) VALUES ('T9EC', 'Máy bảo trì thử', 1)")
+        Exec("INSERT IGNORE INTO EM_tblModel (ModelID, ModelName1, MacCateID) VALUES ('T9EM3', 'Model 3', 'T9EC')")
+        Exec("INSERT IGNORE INTO EM_tblMachine (MachineID, MachineName1, ModelID) VALUES ('T9E3', 'Máy E3', 'T9EM3')")
+        Exec("INSERT IGNORE INTO EM_tblOrder (MRowID, OrderID, WorkID, ModelID) VALUES ('T9EO3', 'T9EO3', 'T9W3', 'T9EM3')")
+        Dim screen = Session.Open("ER")
+        Using Session.Answer(DialogResult.OK)
+            Session.Press(screen, "btnAdd")
+            Session.Enter(screen, "slkModelID", "T9EM3")
+            Session.Enter(screen, "txtMachineID", "T9E3")
+            Session.Enter(screen, "txtEOmRowID", "T9EO3")
+            Session.Enter(screen, "cmbiResult", "1")
+            Session.Enter(screen, "txtMemo1", "Kết quả thử")
+            Dim lines = ListOf(Of EM_clsResult)(screen).DetailData
+            Dim line = lines.NewRow()
+            JS_FixNull(line)
+            lines.Rows.Add(line)
+            Session.Press(screen, "btnSave")
+        End Using
+        Assert.Equal(1, CInt(Value("SELECT iResult FROM EM_tblResult WHERE MachineID = 'T9E3' AND EOMRowID = 'T9EO3'")))
+        Dim again = ListOf(Of EM_clsResult)(Session.Open("ER"))
+        Assert.Contains(again.ListData.Rows.Cast(Of DataRow), Function(r) CStr(r("MachineID")) = "T9E3")
     End Sub
 End Class
