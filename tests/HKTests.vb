@@ -154,4 +154,21 @@ Public Class HKTests
             Assert.Equal({"HKTA 400 0", "HKTB 0 1000", "HKTC 0 0"}, .ReturnDataTable().Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
         End With
     End Sub
+
+    ' HKI4 on an empty list: a new indicator is added, its rules picked from the code lists, saved, and comes back on reopen.
+    <Fact>
+    Public Sub Index4_AddsTheFirstIndicatorSavesAndReopensIt()
+        Exec("DELETE FROM HK_tblIndex4Val") : Exec("DELETE FROM HK_tblIndex4")
+        Exec("INSERT IGNORE INTO HK_tblIndex3 (Index3ID, Index3Name1) VALUES ('HKT3', 'Cấp 3')")
+        Dim screen = Session.Open("HKI4")
+        Session.Press(screen, "btnAdd")
+        For Each box In {("txtIndex4ID", "HKT9"), ("txtIndex4Name1", "Năng suất"), ("cmbIndex3ID", "HKT3"), ("cmbPeriodic", "M"), ("cmbTrend", "T"),
+                         ("cmbMultiRule", "SUM"), ("cmbValueRule", "N"), ("cmbScoreRule", "T")}
+            Session.Enter(screen, box.Item1, box.Item2)
+        Next
+        Session.Press(screen, "btnSave")
+        Assert.Equal(1, CType(screen, JS_Form).iStatus)
+        screen = Session.Open("HKI4")
+        Assert.Equal("HKT9 Năng suất T", Session.Find(Of Control)(screen, "txtIndex4ID").Text & " " & Session.Find(Of Control)(screen, "txtIndex4Name1").Text & " " & Session.Find(Of Control)(screen, "cmbScoreRule").Text)
+    End Sub
 End Class
