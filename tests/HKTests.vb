@@ -171,4 +171,26 @@ Public Class HKTests
         screen = Session.Open("HKI4")
         Assert.Equal("HKT9 Năng suất T", Session.Find(Of Control)(screen, "txtIndex4ID").Text & " " & Session.Find(Of Control)(screen, "txtIndex4Name1").Text & " " & Session.Find(Of Control)(screen, "cmbScoreRule").Text)
     End Sub
+
+    ' HKX1: the staff of the period's goal sheets that carry the indicator come up, take their values and keep them on reopen.
+    <Fact>
+    Public Sub Collect_SavesEachStaffMembersValueOfTheIndicatorAndReopensIt()
+        Rows()
+        AddGoal("Thu thập", 50, 50, "HKT1", "HKT2")
+        Dim open = Function()
+                       Dim s = Session.Open("HKX1")
+                       Session.Enter(s, "cmbClassID", "CL1") : Session.Enter(s, "cmbIndex4ID", "HKT1")
+                       Session.Press(s, "btnAdd")
+                       Return s
+                   End Function
+        Dim screen = open()
+        Session.Press(screen, "btnEdit")
+        For Each r As DataRow In Session.Find(Of HK.HK_clsCollect)(screen, "List").ListData.Rows
+            r("ValueX") = If(CStr(r("ObjID")) = "HKT1", 7, 9)
+        Next
+        Session.Press(screen, "btnSave")
+        Assert.Equal(1, CType(screen, JS_Form).iStatus)
+        screen = open()
+        Assert.Equal({"HKT1 7", "HKT2 9"}, Session.Find(Of HK.HK_clsCollect)(screen, "List").ListData.Rows.Cast(Of DataRow).Select(Function(r) r("ObjID") & " " & CInt(r("ValueX"))).OrderBy(Function(x) x).ToArray())
+    End Sub
 End Class
