@@ -44,3 +44,15 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('HKX1', 'ObjName', 'ObjName', N'Tên đối tượng', 200, 4, '', 3, 0, 0, 1), ('HKX1', 'ValueID', 'ValueID', N'Mức', 80, 4, '', 4, 0, 1, 1),
 ('HKX1', 'ValueName1', 'ValueName1', N'Tên mức', 160, 4, '', 5, 0, 0, 1), ('HKX1', 'ValueX', 'ValueX', N'Giá trị', 90, 2, 'n2', 6, 1, 1, 1),
 ('HKX1', 'Remark', 'Remark', N'Ghi chú', 180, 4, '', 7, 0, 1, 1);
+
+-- HKI4: the level-4 indicators (HK_spIndex4_Find) and, under each, its value list (HKI4X: HK_tblIndex4Val).
+INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly) VALUES ('HKI4', N'HK:  Chỉ tiêu cấp 4', 1), ('HKI4X', N'HK:  Giá trị đánh giá', 1);
+INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColFormat, ColIndex, IsSum, IsAllowEdit, IsVisible) VALUES
+('HKI4', 'Index4ID', 'Index4ID', N'Mã chỉ tiêu', 90, 4, '', 1, 0, 0, 1), ('HKI4', 'Index4Name1', 'Index4Name1', N'Tên chỉ tiêu', 220, 4, '', 2, 0, 0, 1),
+('HKI4', 'UMName', 'UMName', N'ĐVT', 60, 4, '', 3, 0, 0, 1), ('HKI4', 'Index3ID', 'Index3ID', N'Chỉ tiêu cấp 3', 90, 4, '', 4, 0, 0, 1),
+('HKI4', 'Periodic', 'Periodic', N'Tần suất', 60, 4, '', 5, 0, 0, 1), ('HKI4', 'Trend', 'Trend', N'Xu hướng', 60, 4, '', 6, 0, 0, 1),
+('HKI4', 'MultiRule', 'MultiRule', N'C.thức t.kê', 70, 4, '', 7, 0, 0, 1), ('HKI4', 'ValueRule', 'ValueRule', N'Cách tính giá trị', 70, 4, '', 8, 0, 0, 1),
+('HKI4', 'ScoreRule', 'ScoreRule', N'Cách tính chỉ số', 70, 4, '', 9, 0, 0, 1), ('HKI4', 'Remark', 'Remark', N'Ghi chú', 160, 4, '', 10, 0, 0, 1),
+('HKI4', 'IsLocked', 'IsLocked', N'Khóa', 50, 1, '', 11, 0, 0, 1),
+('HKI4X', 'ValueID', 'ValueID', N'Mã mức', 80, 4, '', 1, 0, 0, 1), ('HKI4X', 'ValueName1', 'ValueName1', N'Tên mức', 220, 4, '', 2, 0, 0, 1),
+('HKI4X', 'ValueX', 'ValueX', N'Giá trị', 90, 2, 'n2', 3, 0, 0, 1);
