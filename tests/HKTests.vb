@@ -155,21 +155,20 @@ Public Class HKTests
         End With
     End Sub
 
-    ' HKI4 on an empty list: a new indicator is added, its rules picked from the code lists, saved, and comes back on reopen.
+    ' HKI4 on an empty list: a new indicator is added with its default rules (one changed from the code list), saved, and comes back on reopen.
     <Fact>
     Public Sub Index4_AddsTheFirstIndicatorSavesAndReopensIt()
         Exec("DELETE FROM HK_tblIndex4Val") : Exec("DELETE FROM HK_tblIndex4")
         Exec("INSERT IGNORE INTO HK_tblIndex3 (Index3ID, Index3Name1) VALUES ('HKT3', 'Cấp 3')")
         Dim screen = Session.Open("HKI4")
         Session.Press(screen, "btnAdd")
-        For Each box In {("txtIndex4ID", "HKT9"), ("txtIndex4Name1", "Năng suất"), ("cmbIndex3ID", "HKT3"), ("cmbPeriodic", "M"), ("cmbTrend", "T"),
-                         ("cmbMultiRule", "SUM"), ("cmbValueRule", "N"), ("cmbScoreRule", "T")}
+        For Each box In {("txtIndex4ID", "HKT9"), ("txtIndex4Name1", "Năng suất"), ("cmbIndex3ID", "HKT3"), ("cmbScoreRule", "T")}
             Session.Enter(screen, box.Item1, box.Item2)
         Next
         Session.Press(screen, "btnSave")
         Assert.Equal(1, CType(screen, JS_Form).iStatus)
         screen = Session.Open("HKI4")
-        Assert.Equal("HKT9 Năng suất T", Session.Find(Of Control)(screen, "txtIndex4ID").Text & " " & Session.Find(Of Control)(screen, "txtIndex4Name1").Text & " " & Session.Find(Of Control)(screen, "cmbScoreRule").Text)
+        Assert.Equal("HKT9 Năng suất M T SUM N T", String.Join(" ", {"txtIndex4ID", "txtIndex4Name1", "cmbPeriodic", "cmbTrend", "cmbMultiRule", "cmbValueRule", "cmbScoreRule"}.Select(Function(n) Session.Find(Of Control)(screen, n).Text)))
     End Sub
 
     ' HKX1: the staff of the period's goal sheets that carry the indicator come up, take their values and keep them on reopen.

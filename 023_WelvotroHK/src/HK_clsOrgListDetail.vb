@@ -93,10 +93,11 @@ Public Class HK_clsIndex4
             .Item("ScoreRule") = "R"
         End With
 
-        ' The bound boxes take the new row only once it stands in every index of the table (the code's key is also the relation's).
+        ' The bound boxes take the new row, with its defaults, only once it stands in every index of the table (the code's key is also the relation's).
         ListBind.SuspendBinding()
         ListData.Rows.Add(Row)
         ListBind.ResumeBinding()
+        ListBind.ResetBindings(False)
         ' The new row becomes current, so ListPosition and the bound controls refer to it.
         ListBind.MoveLast()
         Return Row
