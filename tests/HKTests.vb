@@ -154,4 +154,42 @@ Public Class HKTests
             Assert.Equal({"HKTA 400 0", "HKTB 0 1000", "HKTC 0 0"}, .ReturnDataTable().Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
         End With
     End Sub
+
+    ' HKI4 on an empty list: a new indicator is added with its default rules (one changed from the code list), saved, and comes back on reopen.
+    <Fact>
+    Public Sub Index4_AddsTheFirstIndicatorSavesAndReopensIt()
+        Exec("DELETE FROM HK_tblIndex4Val") : Exec("DELETE FROM HK_tblIndex4")
+        Exec("INSERT IGNORE INTO HK_tblIndex3 (Index3ID, Index3Name1) VALUES ('HKT3', 'Cấp 3')")
+        Dim screen = Session.Open("HKI4")
+        Session.Press(screen, "btnAdd")
+        For Each box In {("txtIndex4ID", "HKT9"), ("txtIndex4Name1", "Năng suất"), ("cmbIndex3ID", "HKT3"), ("cmbScoreRule", "T")}
+            Session.Enter(screen, box.Item1, box.Item2)
+        Next
+        Session.Press(screen, "btnSave")
+        Assert.Equal(1, CType(screen, JS_Form).iStatus)
+        screen = Session.Open("HKI4")
+        Assert.Equal("HKT9 Năng suất M T SUM N T", String.Join(" ", {"txtIndex4ID", "txtIndex4Name1", "cmbPeriodic", "cmbTrend", "cmbMultiRule", "cmbValueRule", "cmbScoreRule"}.Select(Function(n) Session.Find(Of Control)(screen, n).Text)))
+    End Sub
+
+    ' HKX1: the staff of the period's goal sheets that carry the indicator come up, take their values and keep them on reopen.
+    <Fact>
+    Public Sub Collect_SavesEachStaffMembersValueOfTheIndicatorAndReopensIt()
+        Rows()
+        AddGoal("Thu thập", 50, 50, "HKT1", "HKT2")
+        Dim open = Function()
+                       Dim s = Session.Open("HKX1")
+                       Session.Enter(s, "cmbClassID", "CL1") : Session.Enter(s, "cmbIndex4ID", "HKT1")
+                       Session.Press(s, "btnAdd")
+                       Return s
+                   End Function
+        Dim screen = open()
+        Session.Press(screen, "btnEdit")
+        For Each r As DataRow In Session.Find(Of HK.HK_clsCollect)(screen, "List").ListData.Rows
+            r("ValueX") = If(CStr(r("ObjID")) = "HKT1", 7, 9)
+        Next
+        Session.Press(screen, "btnSave")
+        Assert.Equal(1, CType(screen, JS_Form).iStatus)
+        screen = open()
+        Assert.Equal({"HKT1 7", "HKT2 9"}, Session.Find(Of HK.HK_clsCollect)(screen, "List").ListData.Rows.Cast(Of DataRow).Select(Function(r) r("ObjID") & " " & CInt(r("ValueX"))).OrderBy(Function(x) x).ToArray())
+    End Sub
 End Class
