@@ -335,4 +335,42 @@ Public Class FATests
         Dim saved = Query("SELECT e.TransID, e.SysID, a.AlloAmt FROM FA_tblPreCostAllo a JOIN GA_tblEntry e ON e.MRowID = a.MRowID WHERE a.PreRowID = 'TFAP4'")
         Assert.Equal("FE FC 300000", saved.Rows(0)(0) & " " & saved.Rows(0)(1) & " " & CDec(saved.Rows(0)(2)).ToString("0"))
     End Sub
+
+    ' The rows a sale (FS) or return (FT) of an asset needs: a customer whose currency (VND, rate 1), payment term and debt account
+    ' the screen copies onto the voucher, a salesman, an output VAT and the accounts of the lines.
+    Private Shared Sub SaleRows()
+        Query("INSERT IGNORE INTO CL_tblForgList (ForgID, ForgName, FixedRate) VALUES ('VND', N'Đồng', 1)")
+        Query("INSERT IGNORE INTO CL_tblPaymentList (PaymentID, PaymentName1) VALUES ('TFAPAY', N'Tiền mặt thử')")
+        Query("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('131', N'Phải thu', 2), ('33311', N'Thuế ra', 4), ('811', N'Chi phí khác', 7), ('7111', N'Thu thanh lý', 6)")
+        Query("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, IsCustomer, IsEmployee, PaymentID, OrglID, DebtRecAcctID) VALUES ('TFAKH', N'Khách thử', 1, 0, 'TFAPAY', 'VND', '131'), ('TFANV', N'Nhân viên thử', 0, 1, '', 'VND', '')")
+        Query("INSERT IGNORE INTO CL_tblVatList (VatID, VatName1, VatPer, IsOutput) VALUES ('TFA10', N'VAT 10% thử', 10, 1)")
+    End Sub
+
+    ' FS: a customer entered fills the debtor, its currency and rate, payment term and debt account; a line of the card sold at
+    ' 1,000,000 with 10% VAT saves, and the screen reloads the voucher with its customer, rate and line.
+    <Fact>
+    Public Sub Liquidation_SellsAnAssetToACustomer_SavesAndReloads()
+        SaleRows()
+        PlacedCard("TFS1", "TFS-01")
+        Dim screen = Session.Open("FS")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "cmbBranchID", "CN01")
+        Session.Enter(screen, "cmbiData", "1")
+        Session.Enter(screen, "cmbObjectID", "TFAKH")
+        Session.Enter(screen, "cmbStaffID", "TFANV")
+        Session.Enter(screen, "cmbVatAcctID", "33311")
+        Session.Enter(screen, "txtMemo1", "Bán thử")
+        Dim grid = Session.Find(Of GridView)(screen, "dgvDetail")
+        grid.GetType().GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(grid, {EventArgs.Empty})
+        grid.SetRowCellValue(0, "AssetID", "TFS-01")
+        grid.SetRowCellValue(0, "InvQty", 1) : grid.SetRowCellValue(0, "SellUnit", 1000000) : grid.SetRowCellValue(0, "VatID", "TFA10")
+        grid.SetRowCellValue(0, "OffAcctID", "811") : grid.SetRowCellValue(0, "SaleAcctID", "7111")
+        Using Session.Answer(DialogResult.OK)
+            Session.Press(screen, "btnSave")
+        End Using
+        Dim saved = Query("SELECT CONCAT(LEFT(e.DocumentID, 2), ' ', e.ObjectID, ' ', f.DebtObjID, ' ', f.DebtAcctID, ' ', e.OrglID, ' ', ROUND(e.OrglRate)) FROM GA_tblEntry e JOIN FA_tblEntry f ON f.MRowID = e.MRowID WHERE e.MRowID = '" & Session.Find(Of Control)(screen, "txtMRowID").Text & "'")
+        Assert.Equal("FS TFAKH TFAKH 131 VND 1: TFS-01 1000000 1100000", saved.Rows(0)(0) & ":" & String.Concat(Enumerable.Range(0, grid.RowCount).
+            Select(Function(i) " " & grid.GetRowCellValue(i, "AssetID") & " " & CDec(grid.GetRowCellValue(i, "BaseAmt")).ToString("0") & " " & CDec(grid.GetRowCellValue(i, "BaseAmtAftVat")).ToString("0"))))
+        screen.Close()
+    End Sub
 End Class
