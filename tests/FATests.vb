@@ -336,14 +336,16 @@ Public Class FATests
         Assert.Equal("FE FC 300000", saved.Rows(0)(0) & " " & saved.Rows(0)(1) & " " & CDec(saved.Rows(0)(2)).ToString("0"))
     End Sub
 
-    ' The rows a sale (FS) or return (FT) of an asset needs: a customer whose currency (VND, rate 1), payment term and debt account
-    ' the screen copies onto the voucher, a salesman, an output VAT and the accounts of the lines.
+    ' The rows a sale (FS) or return (FT) of an asset needs: a customer and a vendor whose currency (VND, rate 1), payment term and
+    ' debt account the screen copies onto the voucher, a salesman, an output and an input VAT and the accounts of the voucher.
     Private Shared Sub SaleRows()
         Query("INSERT IGNORE INTO CL_tblForgList (ForgID, ForgName, FixedRate) VALUES ('VND', N'Đồng', 1)")
         Query("INSERT IGNORE INTO CL_tblPaymentList (PaymentID, PaymentName1) VALUES ('TFAPAY', N'Tiền mặt thử')")
-        Query("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('131', N'Phải thu', 2), ('33311', N'Thuế ra', 4), ('811', N'Chi phí khác', 7), ('7111', N'Thu thanh lý', 6)")
+        Query("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('131', N'Phải thu', 2), ('33311', N'Thuế ra', 4), ('811', N'Chi phí khác', 7), ('7111', N'Thu thanh lý', 6), " &
+              "('331', N'Phải trả', 3), ('33331', N'Thuế nhập khẩu', 4), ('333121', N'Thuế GTGT nhập', 4), ('33321', N'Thuế TTĐB', 4)")
         Query("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, IsCustomer, IsEmployee, PaymentID, OrglID, DebtRecAcctID) VALUES ('TFAKH', N'Khách thử', 1, 0, 'TFAPAY', 'VND', '131'), ('TFANV', N'Nhân viên thử', 0, 1, '', 'VND', '')")
-        Query("INSERT IGNORE INTO CL_tblVatList (VatID, VatName1, VatPer, IsOutput) VALUES ('TFA10', N'VAT 10% thử', 10, 1)")
+        Query("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, IsVendor, PaymentID, OrglID, DebtPayAcctID) VALUES ('TFANCC', N'Nhà cung cấp thử', 1, 'TFAPAY', 'VND', '331')")
+        Query("INSERT IGNORE INTO CL_tblVatList (VatID, VatName1, VatPer, IsOutput) VALUES ('TFA10', N'VAT 10% thử', 10, 1), ('TFA10I', N'VAT vào 10% thử', 10, 0)")
     End Sub
 
     ' FS: a customer entered fills the debtor, its currency and rate, payment term and debt account; a line of the card sold at
@@ -370,6 +372,35 @@ Public Class FATests
         End Using
         Dim saved = Query("SELECT CONCAT(LEFT(e.DocumentID, 2), ' ', e.ObjectID, ' ', f.DebtObjID, ' ', f.DebtAcctID, ' ', e.OrglID, ' ', ROUND(e.OrglRate)) FROM GA_tblEntry e JOIN FA_tblEntry f ON f.MRowID = e.MRowID WHERE e.MRowID = '" & Session.Find(Of Control)(screen, "txtMRowID").Text & "'")
         Assert.Equal("FS TFAKH TFAKH 131 VND 1: TFS-01 1000000 1100000", saved.Rows(0)(0) & ":" & String.Concat(Enumerable.Range(0, grid.RowCount).
+            Select(Function(i) " " & grid.GetRowCellValue(i, "AssetID") & " " & CDec(grid.GetRowCellValue(i, "BaseAmt")).ToString("0") & " " & CDec(grid.GetRowCellValue(i, "BaseAmtAftVat")).ToString("0"))))
+        screen.Close()
+    End Sub
+
+    ' FT: a vendor entered fills the debtor, its currency, rate, payment term and payable account; a line of the card returned at
+    ' 2,000,000 with 10% input VAT saves, and the screen reloads the voucher with its line.
+    <Fact>
+    Public Sub Return_SendsAnAssetBackToItsVendor_SavesAndReloads()
+        SaleRows()
+        PlacedCard("TFT1", "TFT-01")
+        Dim screen = Session.Open("FT")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "cmbBranchID", "CN01")
+        Session.Enter(screen, "cmbiData", "1")
+        Session.Enter(screen, "cmbObjectID", "TFANCC")
+        Session.Enter(screen, "cmbStaffID", "TFANV")
+        For Each acct In {"cmbVatAcctID 33311", "cmbTaxImpAcctID 33331", "cmbVatImpAcctID 333121", "cmbEcsAcctID 33321"}
+            Session.Enter(screen, acct.Split(" "c)(0), acct.Split(" "c)(1))
+        Next
+        Session.Enter(screen, "txtMemo1", "Trả lại thử")
+        Dim grid = Session.Find(Of GridView)(screen, "dgvDetail")
+        grid.GetType().GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(grid, {EventArgs.Empty})
+        grid.SetRowCellValue(0, "AssetID", "TFT-01")
+        grid.SetRowCellValue(0, "InvQty", 1) : grid.SetRowCellValue(0, "CostUnit", 2000000) : grid.SetRowCellValue(0, "VatID", "TFA10I")
+        Using Session.Answer(DialogResult.OK)
+            Session.Press(screen, "btnSave")
+        End Using
+        Dim saved = Query("SELECT CONCAT(LEFT(e.DocumentID, 2), ' ', e.ObjectID, ' ', f.DebtAcctID, ' ', e.OrglID, ' ', ROUND(e.OrglRate)) FROM GA_tblEntry e JOIN FA_tblEntry f ON f.MRowID = e.MRowID WHERE e.MRowID = '" & Session.Find(Of Control)(screen, "txtMRowID").Text & "'")
+        Assert.Equal("FT TFANCC 331 VND 1: TFT-01 2000000 2200000", saved.Rows(0)(0) & ":" & String.Concat(Enumerable.Range(0, grid.RowCount).
             Select(Function(i) " " & grid.GetRowCellValue(i, "AssetID") & " " & CDec(grid.GetRowCellValue(i, "BaseAmt")).ToString("0") & " " & CDec(grid.GetRowCellValue(i, "BaseAmtAftVat")).ToString("0"))))
         screen.Close()
     End Sub
