@@ -367,6 +367,7 @@ Public Class FATests
         grid.SetRowCellValue(0, "AssetID", "TFS-01")
         grid.SetRowCellValue(0, "InvQty", 1) : grid.SetRowCellValue(0, "SellUnit", 1000000) : grid.SetRowCellValue(0, "VatID", "TFA10")
         grid.SetRowCellValue(0, "OffAcctID", "811") : grid.SetRowCellValue(0, "SaleAcctID", "7111")
+        grid.SetRowCellValue(0, "FaAmt", 3000000) : grid.SetRowCellValue(0, "DepAmt", 1000000)
         Using Session.Answer(DialogResult.OK)
             Session.Press(screen, "btnSave")
         End Using
@@ -374,6 +375,9 @@ Public Class FATests
         Assert.Equal("FS TFAKH TFAKH 131 VND 1: TFS-01 1000000 1100000", saved.Rows(0)(0) & ":" & String.Concat(Enumerable.Range(0, grid.RowCount).
             Select(Function(i) " " & grid.GetRowCellValue(i, "AssetID") & " " & CDec(grid.GetRowCellValue(i, "BaseAmt")).ToString("0") & " " & CDec(grid.GetRowCellValue(i, "BaseAmtAftVat")).ToString("0"))))
         screen.Close()
+        ' FA54 lists the sale with the cost and depreciation it takes off, and what was left of the asset.
+        Dim sold = Query("CALL FA_rptLiquidation('', '2000-01-01', '2099-12-31', '', 'TFS-01', 0, 0, 1, '')")
+        Assert.Equal("3000000 1000000 2000000 1000000", String.Join(" ", {"FaAmt", "DepAmt", "GrossAmt", "BaseAmtBefVat"}.Select(Function(c) CDec(sold.Rows(0)(c)).ToString("0"))))
     End Sub
 
     ' FT: a vendor entered fills the debtor, its currency, rate, payment term and payable account; a line of the card returned at
