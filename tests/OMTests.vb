@@ -86,7 +86,7 @@ Public Class OMTests
             Exec("DELETE FROM " & t & " WHERE MRowID IN (SELECT e.MRowID FROM (SELECT MRowID FROM GA_tblEntry WHERE ObjectID = '" & Vendor & "') e)")
         Next
         Exec("DELETE FROM OM_tblInvoiceItem WHERE RowID = 'T8OF1F'")
-        Exec("DELETE FROM MM_tblProductF WHERE MRowID = 'T8OF1'")
+        Exec("DELETE FROM MM_tblProductF WHERE MRowID = 'T8OF1' OR MOMRowID = 'T8OO1'")
         Exec("DELETE FROM MM_tblProduct WHERE MRowID = 'T8OF1'")
         Exec("INSERT INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, ObjectID, BranchID, TransID, iData, iApp) VALUES ('T8OF1', 'T8OF-1', CURDATE(), '" & Vendor & "', '" & JS_BranchID & "', 'OF', 1, 3)")
         Exec("INSERT INTO MM_tblProduct (MRowID, PaymentID, DebtAcctID, VatAcctID, IsNoneVat) VALUES ('T8OF1', 'T8PT', 'T8D1', 'T8V1', 1)")
@@ -338,35 +338,32 @@ Public Class OMTests
         Assert.Equal("T8OM", CStr(Session.Find(Of GridView)(reopened, "dgvItemM").GetRowCellValue(0, "MItemID")))
     End Sub
 
-    ' OF: a receipt takes the 60 left on the vendor's order T8OO-1 (40 already received by T8OF-1) at the order's price, its 120 of
-    ' material from the product's norm out of the 150 sent out for the order, and is saved with both; the lines come back on reopen.
-    <Fact>
-    Public Sub Product_TakesTheOrdersLinesAndItsNormsMaterialsAndTheyComeBackOnReopen()
+    ' A new receipt (OF) or return (OT) numbered id of the vendor's order T8OO-1 (40 of it received by T8OF-1), its header filled as
+    ' its save asks, the order's lines loaded from the tools; the product's norm takes 2 of the fabric a piece.
+    Private Shared Function ProductDoc(code As String, mode As Integer, id As String) As Form
         Clear()
         Receipt()
         Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1, UMID, UMID1, Factor, Factor1, iItem, StoreID) VALUES ('T8OM', 'Vải thử', 'MET', 'MET', 1, 1, 2, 'T8OK')")
         Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('627T8', 'Chi phí thử', 0), ('T8K5', 'Kho thử', 5), ('T8K8', 'Giá vốn thử', 8), ('621T8', 'Nguyên liệu thử', 0)")
         Exec("INSERT IGNORE INTO CL_tblStoreList (StoreID, StoreName1, iStore) VALUES ('T8OG', 'Kho nhà gia công thử', 2)")
-        Exec("INSERT IGNORE INTO CL_tblItemIEMode (IEModeID, IEModeName1, iIEMode, TransID) VALUES ('T8OF', 'Nhập gia công thử', 1, 'OF')")
+        Exec("INSERT IGNORE INTO CL_tblItemIEMode (IEModeID, IEModeName1, iIEMode, TransID) VALUES ('T8" & code & "', 'Gia công thử', " & mode & ", '" & code & "')")
         Exec("DELETE FROM MM_tblNormM WHERE MRowID = 'T8ON'")
         Exec("DELETE FROM MM_tblNorm WHERE FItemID = '" & Item & "'")
         Exec("INSERT INTO MM_tblNorm (MRowID, FItemID, iApp) VALUES ('T8ON', '" & Item & "', 3)")
         Exec("INSERT INTO MM_tblNormM (RowID, MRowID, MItemID, LossPer, QtyUM1, iRow) VALUES ('T8ON1', 'T8ON', 'T8OM', 0, 2, 1)")
         Exec("DELETE FROM MM_tblProductM WHERE MItemID = 'T8OM'")
         Exec("REPLACE INTO IM_tblEntryItem (RowID, MRowID, MOMRowID, ItemID, QtyUM1, IsInput) VALUES ('T8OE1M', 'T8OE1', 'T8OO1', 'T8OM', 150, 0)")
-        Exec("DELETE FROM MM_tblProductF WHERE MOMRowID = 'T8OO1' AND MRowID <> 'T8OF1'")
-        Exec("DELETE FROM GA_tblEntry WHERE DocumentID = 'T8OF-2'")
         JS_dtAcct = Nothing
-        Dim screen = Session.Open("OF")
+        Dim screen = Session.Open(code)
         Session.Press(screen, "btnAdd")
-        Session.Enter(screen, "txtDocumentID", "T8OF-2")
+        Session.Enter(screen, "txtDocumentID", id)
         Session.Enter(screen, "slkObjectID", Vendor)
-        Session.Enter(screen, "txtMemo1", "Nhập gia công thử")
+        Session.Enter(screen, "txtMemo1", "Gia công thử")
         Session.Enter(screen, "cmbStageID", "T8OS")
         Session.Enter(screen, "cmbDebtAcctID", "T8D1")
         Session.Enter(screen, "cmbExpAcctID", "627T8")
         Session.Enter(screen, "cmbVatAcctID", "T8V1")
-        Session.Enter(screen, "cmbIEModeID", "T8OF")
+        Session.Enter(screen, "cmbIEModeID", "T8" & code)
         Session.Enter(screen, "cmbPaymentID", "T8PT")
         Session.Enter(screen, "chkIsNoneVat", True)
         Session.Enter(screen, "txtMOID", "T8OO-1")
@@ -375,17 +372,48 @@ Public Class OMTests
         lines.SetRowCellValue(0, "IvmAcctID", "T8K5")
         lines.SetRowCellValue(0, "OffAcctID", "T8K8")
         lines.SetRowCellValue(0, "VatID", "T8V10")
+        Return screen
+    End Function
+
+    ' The materials of the product lines worked out from the norm (the header button), from the vendor's store.
+    Private Shared Sub Materials(screen As Form)
         Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabDetail")
         tabs.GetType().GetMethod("RaiseHeaderButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(tabs, {tabs.CustomHeaderButtons(1)})
         Dim materials = Session.Find(Of GridView)(screen, "dgvItemM")
         materials.SetRowCellValue(0, "StoreID", "T8OG")
         materials.SetRowCellValue(0, "IvmAcctID", "T8K5")
         materials.SetRowCellValue(0, "OffAcctID", "621T8")
+    End Sub
+
+    ' OF: a receipt takes the 60 left on the vendor's order T8OO-1 (40 already received by T8OF-1) at the order's price, its 120 of
+    ' material from the product's norm out of the 150 sent out for the order, and is saved with both; the lines come back on reopen.
+    <Fact>
+    Public Sub Product_TakesTheOrdersLinesAndItsNormsMaterialsAndTheyComeBackOnReopen()
+        Dim screen = ProductDoc("OF", 1, "T8OF-2")
+        Materials(screen)
         Save(screen)
         Assert.Equal({"60 T8OM 120"}, Rows("SELECT CONCAT(ROUND(f.QtyUM1), ' ', m.MItemID, ' ', ROUND(m.QtyUM1)) FROM GA_tblEntry e JOIN MM_tblProductF f ON f.MRowID = e.MRowID JOIN MM_tblProductM m ON m.MRowID = e.MRowID WHERE e.DocumentID = 'T8OF-2'"))
         Dim reopened = Session.Open("OF")
         Pick(reopened, "DocumentID", "T8OF-2")
         Assert.Equal(Item, CStr(Session.Find(Of GridView)(reopened, "dgvItemF").GetRowCellValue(0, "FItemID")))
+        Assert.Equal("T8OM", CStr(Session.Find(Of GridView)(reopened, "dgvItemM").GetRowCellValue(0, "MItemID")))
+    End Sub
+
+    ' OT: a return of 10 of the product received on the vendor's order, with the 20 of fabric its norm gives, is saved under the
+    ' return and comes back on reopen.
+    <Fact>
+    Public Sub Return_SavesTheReturnedProductAndItsMaterialsAndTheyComeBackOnReopen()
+        Dim screen = ProductDoc("OT", 2, "T8OT-1")
+        Dim lines = Session.Find(Of GridView)(screen, "dgvItemF")
+        lines.SetRowCellValue(0, "QtyUM", 10D)
+        lines.SetRowCellValue(0, "QtyUM1", 10D)
+        Materials(screen)
+        Save(screen)
+        Assert.Equal({"OT 10 T8OM 20"}, Rows("SELECT CONCAT(e.TransID, ' ', ROUND(f.QtyUM1), ' ', m.MItemID, ' ', ROUND(m.QtyUM1)) FROM GA_tblEntry e JOIN MM_tblProductF f ON f.MRowID = e.MRowID JOIN MM_tblProductM m ON m.MRowID = e.MRowID WHERE e.DocumentID = 'T8OT-1'"))
+        Dim reopened = Session.Open("OT")
+        Pick(reopened, "DocumentID", "T8OT-1")
+        lines = Session.Find(Of GridView)(reopened, "dgvItemF")
+        Assert.Equal(Item & " 10", lines.GetRowCellValue(0, "FItemID") & " " & CDec(lines.GetRowCellValue(0, "QtyUM1")).ToString("0.##"))
         Assert.Equal("T8OM", CStr(Session.Find(Of GridView)(reopened, "dgvItemM").GetRowCellValue(0, "MItemID")))
     End Sub
 End Class

@@ -204,7 +204,7 @@ Partial Public Class OM_frmReturn
             .Search = slkJobID
             ' IsProduct must not be DBNull in any row, because Field(Of Boolean) cannot convert
             ' it. Only product jobs are listed.
-            .DataSet(JS_Data.JS_Linq2Table(From row In JS_Common.JS_dtJob Where row.Field(Of Boolean)("IsProduct") Select row, JS_Common.JS_dtJob))
+            .DataSet(JS_Data.JS_Linq2Table((From row In JS_Common.JS_dtJob Where row.Field(Of Boolean)("IsProduct") Select row), JS_Common.JS_dtJob))
         End With
 
 
