@@ -416,4 +416,29 @@ Public Class OMTests
         Assert.Equal(Item & " 10", lines.GetRowCellValue(0, "FItemID") & " " & CDec(lines.GetRowCellValue(0, "QtyUM1")).ToString("0.##"))
         Assert.Equal("T8OM", CStr(Session.Find(Of GridView)(reopened, "dgvItemM").GetRowCellValue(0, "MItemID")))
     End Sub
+
+    ' OR: a requirement of 30 of the product from the vendor, numbered by the transaction's automatic number, its line taking the
+    ' product's store, is saved and comes back on reopen.
+    <Fact>
+    Public Sub Require_SavesTheProductLineAndItComesBackOnReopen()
+        Clear()
+        Exec("DELETE FROM MM_tblRequireItem WHERE FItemID = '" & Item & "'")
+        Exec("DELETE FROM MM_tblRequire WHERE ObjectID = '" & Vendor & "'")
+        Dim screen = Session.Open("OR")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "slkObjectID", Vendor)
+        Session.Enter(screen, "txtMemo1", "Gia công thử")
+        Session.Enter(screen, "cmbStageID", "T8OS")
+        Dim lines = Session.Find(Of GridView)(screen, "dgbItem")
+        Invoke(lines, "OnClick", EventArgs.Empty)
+        lines.SetRowCellValue(0, "FItemID", Item)
+        lines.SetRowCellValue(0, "QtyUM1", 30D)
+        Save(screen)
+        Dim saved = Rows("SELECT r.RequireID FROM MM_tblRequire r WHERE r.ObjectID = '" & Vendor & "'")
+        Assert.Equal({"T8OK 30"}, Rows("SELECT CONCAT(i.StoreID, ' ', ROUND(i.QtyUM1)) FROM MM_tblRequire r JOIN MM_tblRequireItem i ON i.MRowID = r.MRowID WHERE r.ObjectID = '" & Vendor & "'"))
+        Dim reopened = Session.Open("OR")
+        Pick(reopened, "RequireID", saved.Single())
+        lines = Session.Find(Of GridView)(reopened, "dgbItem")
+        Assert.Equal(Item & " 30", lines.GetRowCellValue(0, "FItemID") & " " & CDec(lines.GetRowCellValue(0, "QtyUM1")).ToString("0.##"))
+    End Sub
 End Class
