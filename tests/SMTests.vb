@@ -148,18 +148,20 @@ Public Class SMTests
         Assert.Equal(Staff & " " & Item & " 5", Cell(reopened, "dgvItem", "ReceiverID") & " " & Cell(reopened, "dgvItem", "ItemID") & " " & Cell(reopened, "dgvItem", "SaleCom"))
     End Sub
 
-    ' The sales note as the user enters it: the customer, the salesman, payment and accounts, an item line (store, VAT and
-    ' accounts from the item, the discount account typed); saved, it comes back with its line on reopen.
-    <Fact>
-    Public Sub Delivery_SavesTheNoteEnteredOnTheScreenAndItComesBackOnReopen()
-        Clear()
-        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('131T7', 'Phải thu thử', 3), ('3331T7', 'Thuế thử', 4), ('641T7', 'Chi phí thử', 0), " &
-             "('156T7', 'Hàng thử', 5), ('632T7', 'Giá vốn thử', 0), ('511T7', 'Doanh thu thử', 6), ('521T7', 'Chiết khấu thử', 0)")
+    ' The accounts, store and VAT of the notes' lines; the item takes them.
+    Private Shared Sub NoteAccounts()
+        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('131T7', 'Phải thu thử', 3), ('3331T7', 'Thuế thử', 4), ('641T7', 'Chi phí thử', 7), " &
+             "('156T7', 'Hàng thử', 5), ('632T7', 'Giá vốn thử', 7), ('511T7', 'Doanh thu thử', 6), ('521T7', 'Chiết khấu thử', 0)")
         Exec("INSERT IGNORE INTO CL_tblStoreList (StoreID, StoreName1, BranchID) VALUES ('T7K', 'Kho thử', '" & JS_BranchID & "')")
         Exec("INSERT IGNORE INTO CL_tblVatList (VatID, VatName1, IsOutput) VALUES ('T7V', 'Không thuế thử', 1)")
         Exec("UPDATE CL_tblItemList SET StoreID = 'T7K', VatID2 = 'T7V', IvmAcctID = '156T7', CostAcctID = '632T7', SaleAcctID = '511T7' WHERE ItemID = '" & Item & "'")
         JS_dtAcct = Nothing : JS_dtStore = Nothing : JS_dtVat = Nothing
-        Dim screen = Session.Open("SI")
+    End Sub
+
+    ' Enters on the note's or return's screen the customer, salesman, payment, accounts and a line of 2 at 100; saves and reopens it.
+    Private Shared Function EnterNote(code As String) As Form
+        NoteAccounts()
+        Dim screen = Session.Open(code)
         Session.Press(screen, "btnAdd")
         For Each box In {"slkObjectID", "slkDebtObjID"}
             Session.Enter(screen, box, Customer)
@@ -171,12 +173,22 @@ Public Class SMTests
         Session.Enter(screen, "cmbVatAcctID", "3331T7")
         Session.Enter(screen, "cmbCostAcctID", "641T7")
         Line(screen, "dgvItem", "ItemID", Item)
+        Session.Find(Of GridView)(screen, "dgvAcct").SetRowCellValue(0, "OffAcctID", "632T7")
         Session.Find(Of GridView)(screen, "dgvAcct").SetRowCellValue(0, "DisAcctID", "521T7")
         Line(screen, "dgvItem", "QtyUM", 2D, "UnitUM", 100D)
         Save(screen)
-        Dim reopened = Session.Open("SI")
+        Dim reopened = Session.Open(code)
         Pick(reopened, "ObjectID", Customer)
         Assert.Equal(Item & " 2 200 T7K", Cell(reopened, "dgvItem", "ItemID") & " " & Cell(reopened, "dgvItem", "QtyUM") & " " & Cell(reopened, "dgvItem", "BaseAmt") & " " & Cell(reopened, "dgvItem", "StoreID"))
+        Return reopened
+    End Function
+
+    ' The sales note as the user enters it (store, VAT and accounts from the item, the discount account typed); saved, it comes
+    ' back with its line on reopen.
+    <Fact>
+    Public Sub Delivery_SavesTheNoteEnteredOnTheScreenAndItComesBackOnReopen()
+        Clear()
+        Dim reopened = EnterNote("SI")
         ' Printed as the sales note template, the note's line goes to the preview.
         Dim timer As New Timer With {.Interval = 100}, failed As Exception = Nothing
         AddHandler timer.Tick, Sub()
@@ -198,6 +210,62 @@ Public Class SMTests
         If failed IsNot Nothing Then Throw failed
         Assert.Equal({Item & " 2"}, Rows("SELECT CONCAT(ItemID, ' ', ROUND(QtyUM)) FROM `z" & JS_OutputName & "_SM_tmpDelivery`"))
         Assert.Equal("SI1", reopened.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single().ParaFR.ReportID)
+    End Sub
+
+    ' The sales return as the user enters it saves through the notes' procedure and comes back with its line on reopen.
+    <Fact>
+    Public Sub Return_SavesTheReturnEnteredOnTheScreenAndItComesBackOnReopen()
+        Clear()
+        EnterNote("ST")
+    End Sub
+
+    ' Types a document number into the screen's tools flyout, as the user opens it from the lines' header, and takes its lines.
+    Private Shared Sub Take(screen As Form, box As String, number As String)
+        Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabDetail")
+        Invoke(tabs, "RaiseHeaderButtonClick", tabs.CustomHeaderButtons.Cast(Of Object).Single(Function(b) "Tool".Equals(CObj(b).Tag)))
+        Session.Enter(screen, box, number)
+        Session.Press(screen, "btn" & box.Substring(3))
+    End Sub
+
+    ' The master plan takes the lines of the order typed in, what is left of them to plan; saved, it comes back on reopen.
+    <Fact>
+    Public Sub Master_SavesThePlanOfTheTypedOrdersLinesAndItComesBackOnReopen()
+        OrderSixDelivered()
+        Exec("DELETE d FROM SM_tblMasterItem d JOIN SM_tblMaster m ON m.MRowID = d.MRowID WHERE m.Memo1 = 'T7 kế hoạch'")
+        Exec("DELETE FROM SM_tblMaster WHERE Memo1 = 'T7 kế hoạch'")
+        Exec("UPDATE SM_tblOrderItem SET QtyUM1 = 10, DevDate = CURDATE() WHERE RowID = 'T7SOL'")
+        Dim screen = Session.Open("SM")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "txtMasterID", "T7P-1")
+        Session.Enter(screen, "txtMemo1", "T7 kế hoạch")
+        Session.Enter(screen, "slkAssigneeID", JS_LoginID)
+        Take(screen, "txtSOID", "T7SO-1")
+        Save(screen)
+        Dim reopened = Session.Open("SM")
+        Pick(reopened, "Memo1", "T7 kế hoạch")
+        Assert.Equal(Item & " 10", Cell(reopened, "dgvItem", "ItemID") & " " & Cell(reopened, "dgvItem", "QtyUM1"))
+    End Sub
+
+    ' The invoice takes the lines of the sales note typed in, priced as on the note; saved, it comes back on reopen.
+    <Fact>
+    Public Sub Invoice_SavesTheTypedNotesLinesAndItComesBackOnReopen()
+        Clear()
+        Stage("T7S11", Item, 4D, 100D)
+        Dim note = SaveNote("T7S11", "")
+        Exec("UPDATE GA_tblEntry SET DocumentID = 'T7SI-11' WHERE MRowID = '" & note & "'")
+        Exec("UPDATE SM_tblDeliveryItem SET VatID = 'T7V', OffAcctID = '632T7', SaleAcctID = '511T7', DisAcctID = '521T7' WHERE MRowID = '" & note & "'")
+        NoteAccounts()
+        Dim screen = Session.Open("SV")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "slkObjectID", Customer)
+        Session.Enter(screen, "txtMemo1", "T7 hóa đơn")
+        Take(screen, "txtSIID", "T7SI-11")
+        Session.Enter(screen, "cmbDebtAcctID", "131T7")
+        Session.Enter(screen, "cmbVatAcctID", "3331T7")
+        Save(screen)
+        Dim reopened = Session.Open("SV")
+        Pick(reopened, "Memo1", "T7 hóa đơn")
+        Assert.Equal(Item & " 4 400", Cell(reopened, "dgvItem", "ItemID") & " " & Cell(reopened, "dgvItem", "QtyUM") & " " & Cell(reopened, "dgvItem", "OrglAmt"))
     End Sub
 
     Private Shared Function Proc(name As String, ParamArray paras As Object()) As DataTable
@@ -254,7 +322,7 @@ Public Class SMTests
         Clear()
         Exec("DELETE FROM SM_tblOrderItem WHERE RowID = 'T7SOL'")
         Exec("DELETE FROM SM_tblOrder WHERE MRowID = 'T7SO'")
-        Exec("INSERT INTO SM_tblOrder (MRowID, OrderID, ObjectID) VALUES ('T7SO', 'T7SO-1', '" & Customer & "')")
+        Exec("INSERT INTO SM_tblOrder (MRowID, OrderID, ObjectID, BranchID) VALUES ('T7SO', 'T7SO-1', '" & Customer & "', '" & JS_BranchID & "')")
         Exec("INSERT INTO SM_tblOrderItem (RowID, MRowID, ItemID, UMID, QtyUM, UnitUM) VALUES ('T7SOL', 'T7SO', '" & Item & "', 'CAI', 10, 100)")
         Stage("T7S3", Item, 6D, 100D, "T7SOL")
         SaveNote("T7S3", "")

@@ -117,19 +117,21 @@ BEGIN
 END //
 
 -- The delivery note lines an invoice may take, not yet on an invoice: IsLoad 0, every line of the notes picked under SessionID
--- (CZ_tblSelectedList); IsLoad 1, the lines ticked under SessionID (CZ_tblItemList mRowID/dRowID), priced as on the note.
+-- (CZ_tblSelectedList); IsLoad 1, the lines ticked under SessionID (CZ_tblItemList mRowID/dRowID), or those of the note whose number
+-- the screen typed and passes as SessionID; priced and booked as on the note.
 CREATE PROCEDURE SM_spInvoiceItem_GSI(IN SessionID VARCHAR(20), IN iData TINYINT, IN IsLoad BOOLEAN)
 BEGIN
     SELECT d.RowID, d.MRowID AS SIMRowID, d.RowID AS SIDRowID, e.DocumentID AS SIID, e.DocumentDate AS SIDate, d.ItemID,
            IFNULL(c.ItemName1, '') AS ItemName1, IFNULL(c.ItemName1, '') AS CellHint, d.ColorID, d.SizeID, d.UMID, d.QtyUM, d.UnitUM,
            d.OrglAmt, d.BaseAmt, 0 AS PercentDis, 0 AS OrglAmtDis, 0 AS BaseAmtDis, d.OrglAmt AS OrglAmtBefVat, d.BaseAmt AS BaseAmtBefVat,
            d.VatID, d.OrglAmtVat, d.BaseAmtVat, d.OrglAmt + d.OrglAmtVat AS OrglAmtAftVat, d.BaseAmt + d.BaseAmtVat AS BaseAmtAftVat,
-           IFNULL(c.OffAcctID, '') AS OffAcctID, IFNULL(c.SaleAcctID, '') AS SaleAcctID, '' AS DisAcctID, '' AS ProjID,
+           d.OffAcctID, d.SaleAcctID, d.DisAcctID, d.ProjID,
            '' AS Remark1, '' AS Remark2, FALSE AS IsImp
       FROM SM_tblDeliveryItem d JOIN GA_tblEntry e ON e.MRowID = d.MRowID LEFT JOIN CL_tblItemList c ON c.ItemID = d.ItemID
      WHERE NOT EXISTS (SELECT 1 FROM SM_tblInvoiceItem v WHERE v.RowID = d.RowID AND v.MRowID <> '')
        AND IF(IFNULL(IsLoad, 0),
-              EXISTS (SELECT 1 FROM CZ_tblItemList t WHERE t.SessionID = SessionID AND t.mRowID = d.MRowID AND t.dRowID = d.RowID),
+              EXISTS (SELECT 1 FROM CZ_tblItemList t WHERE t.SessionID = SessionID AND t.mRowID = d.MRowID AND t.dRowID = d.RowID)
+              OR (e.DocumentID = SessionID AND e.TransID = 'SI'),
               EXISTS (SELECT 1 FROM CZ_tblSelectedList s WHERE s.SessionID = SessionID AND s.MRowID = d.MRowID))
      ORDER BY e.DocumentDate, e.DocumentID, d.iRow;
 END //

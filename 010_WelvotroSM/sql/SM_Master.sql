@@ -119,7 +119,8 @@ BEGIN
     SELECT d.RowID, d.MRowID, d.SOMRowID, d.SODRowID, IFNULL(s.OrderID, '') AS OrderID, IFNULL(s.ObjectID, '') AS ObjectID,
            IFNULL(o.ItemID, '') AS ItemID, IFNULL(c.ItemName1, '') AS ItemName1, IFNULL(o.ColorID, '') AS ColorID, IFNULL(o.SizeID, '') AS SizeID,
            IFNULL(c.UMID1, '') AS UMID1, IFNULL(c.UMID2, '') AS UMID2, IFNULL(c.UMID3, '') AS UMID3, IFNULL(c.Factor1, 1) AS Factor1,
-           IFNULL(c.Factor3, 1) AS Factor3, IFNULL(o.QtyUM1, 0) AS SOQtyUM1, d.DevDate, d.QtyUM1, d.QtyUM2, d.QtyUM3, d.ContNo,
+           IFNULL(c.Factor3, 1) AS Factor3, IFNULL(c.UMID, '') AS UMID, IFNULL(c.Factor, 1) AS Factor, IFNULL(c.iDecUM, 0) AS iDecUM,
+           IFNULL(c.iDecUM1, 0) AS iDecUM1, IFNULL(c.iDecUM2, 0) AS iDecUM2, IFNULL(c.iDecUM3, 0) AS iDecUM3, IFNULL(o.QtyUM1, 0) AS SOQtyUM1, d.DevDate, d.QtyUM1, d.QtyUM2, d.QtyUM3, d.ContNo,
            d.Remark1, d.Remark2, d.iRow, d.QtyUM1 * IFNULL(o.UnitUM, 0) AS OrglAmt, d.QtyUM1 * IFNULL(o.UnitUM, 0) * IFNULL(s.OrglRate, 1) AS BaseAmt,
            0 AS T07R
       FROM (SELECT t.RowID, '' AS MRowID, t.SOMRowID, t.SODRowID, t.DevDate, t.QtyUM1, t.QtyUM2, t.QtyUM3, t.ContNo, t.Remark1, t.Remark2, t.iRow
@@ -143,12 +144,15 @@ BEGIN
 END //
 
 -- The order lines a plan may take: IsLoad 0, every line of the orders picked under SessionID (CZ_tblSelectedList) with what is
--- left to plan; IsLoad 1, the lines ticked under SessionID (CZ_tblItemList mRowID/dRowID) as new plan lines for what is left.
+-- left to plan; IsLoad 1, the lines ticked under SessionID (CZ_tblItemList mRowID/dRowID) as new plan lines for what is left, or
+-- those of the order whose number the screen typed and passes as SessionID.
 CREATE PROCEDURE SM_spMasterItem_GSO(IN SessionID VARCHAR(20), IN IsLoad BOOLEAN)
 BEGIN
     SELECT LEFT(REPLACE(UUID(), '-', ''), 20) AS RowID, o.MRowID AS SOMRowID, o.RowID AS SODRowID, s.OrderID, s.OrderDate, s.ObjectID,
            o.ItemID, IFNULL(c.ItemName1, '') AS ItemName1, o.ColorID, o.SizeID, IFNULL(c.UMID1, '') AS UMID1, IFNULL(c.UMID2, '') AS UMID2,
-           IFNULL(c.UMID3, '') AS UMID3, IFNULL(c.Factor1, 1) AS Factor1, IFNULL(c.Factor3, 1) AS Factor3, o.QtyUM1 AS SOQtyUM1,
+           IFNULL(c.UMID3, '') AS UMID3, IFNULL(c.Factor1, 1) AS Factor1, IFNULL(c.Factor3, 1) AS Factor3, IFNULL(c.UMID, '') AS UMID,
+           IFNULL(c.Factor, 1) AS Factor, IFNULL(c.iDecUM, 0) AS iDecUM, IFNULL(c.iDecUM1, 0) AS iDecUM1, IFNULL(c.iDecUM2, 0) AS iDecUM2,
+           IFNULL(c.iDecUM3, 0) AS iDecUM3, o.QtyUM1 AS SOQtyUM1,
            IFNULL(o.DevDate, s.DevDateShip) AS DevDate,
            o.QtyUM1 - IFNULL((SELECT SUM(i.QtyUM1) FROM SM_tblMasterItem i WHERE i.SODRowID = o.RowID), 0) AS QtyUM1,
            o.QtyUM2 - IFNULL((SELECT SUM(i.QtyUM2) FROM SM_tblMasterItem i WHERE i.SODRowID = o.RowID), 0) AS QtyUM2,
@@ -156,7 +160,8 @@ BEGIN
            '' AS ContNo, o.Remark1, o.Remark2, 0 AS iRow, o.OrglAmt, o.BaseAmt, 0 AS T07R
       FROM SM_tblOrderItem o JOIN SM_tblOrder s ON s.MRowID = o.MRowID LEFT JOIN CL_tblItemList c ON c.ItemID = o.ItemID
      WHERE IF(IFNULL(IsLoad, 0),
-              EXISTS (SELECT 1 FROM CZ_tblItemList t WHERE t.SessionID = SessionID AND t.mRowID = o.MRowID AND t.dRowID = o.RowID),
+              EXISTS (SELECT 1 FROM CZ_tblItemList t WHERE t.SessionID = SessionID AND t.mRowID = o.MRowID AND t.dRowID = o.RowID)
+              OR s.OrderID = SessionID,
               EXISTS (SELECT 1 FROM CZ_tblSelectedList l WHERE l.SessionID = SessionID AND l.MRowID = o.MRowID))
      ORDER BY s.OrderDate, s.OrderID, o.iRow;
 END //
