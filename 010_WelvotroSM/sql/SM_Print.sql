@@ -48,4 +48,22 @@ BEGIN
     CALL SM_spPrintKeep(OutputName, 'SM_tmpOrder');
 END //
 
+
+-- The quotations picked under SessionID (CZ_tblSelectedList), one row a line, kept for the quotation templates as SM_tmpQuote.
+CREATE PROCEDURE SM_prtQuote(IN SessionID VARCHAR(20), IN SignID VARCHAR(50), IN OutputName VARCHAR(100))
+BEGIN
+    DROP TEMPORARY TABLE IF EXISTS SM_ttPrint;
+    CREATE TEMPORARY TABLE SM_ttPrint AS
+    SELECT r.MRowID, r.QuoteID, r.QuoteDate, r.ExpDate, r.BranchID, r.Memo1, r.ObjectID, IFNULL(o.ObjectName1, '') AS ObjectName1,
+           IFNULL(o.Address1, '') AS Address1, r.OrglID, r.OrglRate, IFNULL(SignID, '') AS SignID, d.iRow, d.ItemID,
+           IFNULL(i.ItemName1, '') AS ItemName1, d.UMID, d.QtyUM, d.UnitUM, d.OrglAmt, d.BaseAmt, d.OrglAmtDis, d.OrglAmtVat,
+           d.OrglAmtBefVat + d.OrglAmtVat AS OrglAmtAftVat, r.CreatorID
+      FROM SM_tblQuote r JOIN CZ_tblSelectedList s ON s.SessionID = SessionID AND s.MRowID = r.MRowID
+      JOIN SM_tblQuoteItem d ON d.MRowID = r.MRowID
+      LEFT JOIN CL_tblObjectList o ON o.ObjectID = r.ObjectID LEFT JOIN CL_tblItemList i ON i.ItemID = d.ItemID
+     WHERE d.ItemID <> ''
+     ORDER BY r.QuoteDate, r.QuoteID, d.iRow;
+    CALL SM_spPrintKeep(OutputName, 'SM_tmpQuote');
+END //
+
 DELIMITER ;
