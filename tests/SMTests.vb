@@ -190,24 +190,7 @@ Public Class SMTests
         Clear()
         Dim reopened = EnterNote("SI")
         ' Printed as the sales note template, the note's line goes to the preview.
-        Dim timer As New Timer With {.Interval = 100}, failed As Exception = Nothing
-        AddHandler timer.Tick, Sub()
-                                   Dim dialog = Application.OpenForms.OfType(Of Welvotro.SM.SM_prtVoucherSI).FirstOrDefault(Function(f) f.Visible)
-                                   If dialog Is Nothing Then Return
-                                   timer.Stop()
-                                   Try
-                                       Session.Enter(dialog, "cmbReportID", "FRSMSI101")
-                                       Session.Press(dialog, "btnPrint")
-                                   Catch ex As Exception
-                                       failed = ex
-                                   Finally
-                                       If dialog.DialogResult = DialogResult.None Then dialog.DialogResult = DialogResult.Cancel
-                                   End Try
-                               End Sub
-        timer.Start()
-        Session.Press(reopened, "btnPrint")
-        timer.Dispose()
-        If failed IsNot Nothing Then Throw failed
+        Print(reopened, "FRSMSI101")
         Assert.Equal({Item & " 2"}, Rows("SELECT CONCAT(ItemID, ' ', ROUND(QtyUM)) FROM `z" & JS_OutputName & "_SM_tmpDelivery`"))
         Assert.Equal("SI1", reopened.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single().ParaFR.ReportID)
     End Sub
@@ -266,6 +249,28 @@ Public Class SMTests
         Dim reopened = Session.Open("SV")
         Pick(reopened, "Memo1", "T7 hóa đơn")
         Assert.Equal(Item & " 4 400", Cell(reopened, "dgvItem", "ItemID") & " " & Cell(reopened, "dgvItem", "QtyUM") & " " & Cell(reopened, "dgvItem", "OrglAmt"))
+    End Sub
+
+    ' Prints the reopened document as the template picked in the screen's print dialog, which the timer answers.
+    Private Shared Sub Print(reopened As Form, template As String)
+        Dim timer As New Timer With {.Interval = 100}, failed As Exception = Nothing
+        AddHandler timer.Tick, Sub()
+                                   Dim dialog = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Visible AndAlso f.Name.StartsWith("SM_prtVoucher"))
+                                   If dialog Is Nothing Then Return
+                                   timer.Stop()
+                                   Try
+                                       Session.Enter(dialog, "cmbReportID", template)
+                                       Session.Press(dialog, "btnPrint")
+                                   Catch ex As Exception
+                                       failed = ex
+                                   Finally
+                                       If dialog.DialogResult = DialogResult.None Then dialog.DialogResult = DialogResult.Cancel
+                                   End Try
+                               End Sub
+        timer.Start()
+        Session.Press(reopened, "btnPrint")
+        timer.Dispose()
+        If failed IsNot Nothing Then Throw failed
     End Sub
 
     Private Shared Function Proc(name As String, ParamArray paras As Object()) As DataTable
@@ -453,5 +458,9 @@ Public Class SMTests
         Dim reopened = Session.Open("SQ")
         Pick(reopened, "Memo1", "T7 báo giá")
         Assert.Equal(Item & " 4 400", Cell(reopened, "dgbItem", "ItemID") & " " & Cell(reopened, "dgbItem", "QtyUM") & " " & Cell(reopened, "dgbItem", "OrglAmt"))
+        ' Printed as the quotation template, its line goes to the preview.
+        Print(reopened, "FRSMSQ101")
+        Assert.Equal({Item & " 4"}, Rows("SELECT CONCAT(ItemID, ' ', ROUND(QtyUM)) FROM `z" & JS_OutputName & "_SM_tmpQuote`"))
+        Assert.Equal("SQ1", reopened.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single().ParaFR.ReportID)
     End Sub
 End Class

@@ -1,4 +1,4 @@
--- Start-up rows: the templates of SM's prints (FR_tblFastReport by ReportID) over SM_prtDelivery's and SM_prtOrder's tables (SM_Print.sql).
+-- Start-up rows: the templates of SM's prints (FR_tblFastReport by ReportID) over SM_prtDelivery's, SM_prtOrder's and SM_prtQuote's tables (SM_Print.sql).
 INSERT INTO FR_tblFastReport (MRowID, ReportID, ReportName1, ReportName2, ReportTitle1, ReportTitle2, FolderName, FileName, FileSource, iRow) VALUES
 ('FRSMSI101', 'SI1', N'Phiếu bán hàng', 'Sales note', N'PHIẾU BÁN HÀNG', 'SALES NOTE', 'SM', 'SM_prtDelivery.frx', N'<?xml version="1.0" encoding="utf-8"?>
 <Report ReportInfo.Name="SM_prtDelivery">
@@ -151,6 +151,37 @@ INSERT INTO FR_tblFastReport (MRowID, ReportID, ReportName1, ReportName2, Report
     </DataBand>
   </ReportPage>
 </Report>', 1),
+('FRSMSQ101', 'SQ1', N'Phiếu báo giá', 'Quotation', N'PHIẾU BÁO GIÁ', 'QUOTATION', 'SM', 'SM_prtQuote.frx', N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="SM_prtQuote">
+  <Dictionary>
+    <TableDataSource Name="DT1" ReferenceName="Data.DT1" DataType="System.Int32" Enabled="true"/>
+  </Dictionary>
+  <ReportPage Name="Page1">
+    <ReportTitleBand Name="ReportTitle1" Width="718.2" Height="28.35">
+      <TextObject Name="txtTitle" Width="718.2" Height="28.35" Text="PHIẾU BÁO GIÁ" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/>
+    </ReportTitleBand>
+    <ColumnHeaderBand Name="ColumnHeader1" Top="32.35" Width="718.2" Height="18.9">
+      <TextObject Name="txtHead1" Left="0.0" Width="89.8" Height="18.9" Text="Số đơn hàng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead2" Left="89.8" Width="89.8" Height="18.9" Text="Ngày" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead3" Left="179.6" Width="89.8" Height="18.9" Text="Khách hàng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead4" Left="269.3" Width="89.8" Height="18.9" Text="Mặt hàng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead5" Left="359.1" Width="89.8" Height="18.9" Text="Đvt" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead6" Left="448.9" Width="89.8" Height="18.9" Text="Số lượng" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead7" Left="538.7" Width="89.8" Height="18.9" Text="Đơn giá" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead8" Left="628.4" Width="89.8" Height="18.9" Text="Thành tiền" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+    </ColumnHeaderBand>
+    <DataBand Name="Data1" Top="55.25" Width="718.2" Height="18.9" DataSource="DT1">
+      <TextObject Name="txtData1" Left="0.0" Width="89.8" Height="18.9" Text="[DT1.QuoteID]"/>
+      <TextObject Name="txtData2" Left="89.8" Width="89.8" Height="18.9" Text="[DT1.QuoteDate]"/>
+      <TextObject Name="txtData3" Left="179.6" Width="89.8" Height="18.9" Text="[DT1.ObjectName1]"/>
+      <TextObject Name="txtData4" Left="269.3" Width="89.8" Height="18.9" Text="[DT1.ItemName1]"/>
+      <TextObject Name="txtData5" Left="359.1" Width="89.8" Height="18.9" Text="[DT1.UMID]"/>
+      <TextObject Name="txtData6" Left="448.9" Width="89.8" Height="18.9" Text="[DT1.QtyUM]" HorzAlign="Right"/>
+      <TextObject Name="txtData7" Left="538.7" Width="89.8" Height="18.9" Text="[DT1.UnitUM]" HorzAlign="Right"/>
+      <TextObject Name="txtData8" Left="628.4" Width="89.8" Height="18.9" Text="[DT1.OrglAmtAftVat]" HorzAlign="Right"/>
+    </DataBand>
+  </ReportPage>
+</Report>', 1),
 ('FRSMSO201', 'SO2', N'Hợp đồng bán hàng', 'Sales contract', N'HỢP ĐỒNG BÁN HÀNG', 'SALES CONTRACT', 'SM', 'SM_prtOrder2.frx', N'<?xml version="1.0" encoding="utf-8"?>
 <Report ReportInfo.Name="SM_prtOrder2">
   <Dictionary>
@@ -220,4 +251,5 @@ INSERT INTO FR_tblFastReportSQL (MRowID, DataID, SQLQuery, IsPivot) VALUES
 ('FRSMST201', 'DT1', 'SELECT * FROM [z@OutputName_SM_tmpDelivery] ORDER BY DocumentDate, DocumentID, iRow', 1),
 ('FRSMSO101', 'DT1', 'SELECT * FROM [z@OutputName_SM_tmpOrder] ORDER BY OrderDate, OrderID, iRow', 1),
 ('FRSMSO201', 'DT1', 'SELECT * FROM [z@OutputName_SM_tmpOrder] ORDER BY OrderDate, OrderID, iRow', 1),
-('FRSMSO301', 'DT1', 'SELECT * FROM [z@OutputName_SM_tmpOrder] ORDER BY OrderDate, OrderID, iRow', 1);
+('FRSMSO301', 'DT1', 'SELECT * FROM [z@OutputName_SM_tmpOrder] ORDER BY OrderDate, OrderID, iRow', 1),
+('FRSMSQ101', 'DT1', 'SELECT * FROM [z@OutputName_SM_tmpQuote] ORDER BY QuoteDate, QuoteID, iRow', 1);
