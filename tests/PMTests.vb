@@ -125,7 +125,9 @@ Public Class PMTests
         Assert.Equal({"T9M10 100000"}, Rows("SELECT CONCAT(i.VatID, ' ', CAST(i.BaseAmtBefVat AS UNSIGNED)) FROM PM_tblInvoiceItem i JOIN PM_tblReceiveItem r ON r.RowID = i.RowID WHERE r.MRowID = '" & receipt & "'"))
         Assert.Equal({"1"}, Rows("SELECT IF(PVMRowID = '', 0, 1) FROM PM_tblReceive WHERE MRowID = '" & receipt & "'"))
         Dim list = Session.Find(Of GridView)(Session.Open("PV"), "dgvList")
-        Assert.Equal("100000", CDec(list.GetRowCellValue(list.RowCount - 1, "BaseAmtAftVat")).ToString("0"))
+        Dim invoice = Rows("SELECT PVMRowID FROM PM_tblReceive WHERE MRowID = '" & receipt & "'")(0)
+        Dim row = Enumerable.Range(0, list.RowCount).Single(Function(n) CStr(list.GetRowCellValue(n, "MRowID")) = invoice)
+        Assert.Equal("100000", CDec(list.GetRowCellValue(row, "BaseAmtAftVat")).ToString("0"))
     End Sub
 
     ' A receipt line that an invoice bills is not offered to another; deleting the invoice offers it again.
