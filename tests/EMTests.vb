@@ -219,6 +219,8 @@ Public Class EMTests
                                                 "WHERE m.DepartID = 'T9ED' AND d.MachineID = 'T9E1' AND d.WorkID = 'T9EW'")))
         Dim again = ListOf(Of EM_clsMaster)(Session.Open("EM"))
         Assert.Contains(again.ListData.Rows.Cast(Of DataRow), Function(r) CStr(r("DepartID")) = "T9ED")
+        ' Numbered by the default pattern: the trans code, the entry month, a dash, then the running number.
+        Assert.Matches("EM\d{4}-\d{4}$", CStr(Value("SELECT MAX(MasterID) FROM EM_tblMaster WHERE DepartID = 'T9ED'")))
     End Sub
 
     <Fact>

@@ -78,16 +78,10 @@ CREATE PROCEDURE PM_spCompare_Save(IN MRowID VARCHAR(20), IN EntryID VARCHAR(30)
 BEGIN
     DECLARE vID VARCHAR(20) DEFAULT IFNULL(MRowID, '');
     DECLARE vNo VARCHAR(30) DEFAULT IFNULL(EntryID, '');
-    DECLARE vLast INT;
     IF iSave = 2 OR vID = '' THEN
         SET vID = PM_fnNewID();
         IF IFNULL(IsAutoID, 0) THEN
-            SELECT MAX(CAST(IF(IsFront, SUBSTRING(c.EntryID, CHAR_LENGTH(IFNULL(FixedID, '')) + 1),
-                                        LEFT(c.EntryID, CHAR_LENGTH(c.EntryID) - CHAR_LENGTH(IFNULL(FixedID, '')))) AS UNSIGNED)) INTO vLast
-              FROM PM_tblCompare c
-             WHERE c.TransID = TransID AND CHAR_LENGTH(c.EntryID) = CHAR_LENGTH(IFNULL(FixedID, '')) + IFNULL(LenNo, 4)
-               AND IF(IsFront, LEFT(c.EntryID, CHAR_LENGTH(IFNULL(FixedID, ''))), RIGHT(c.EntryID, CHAR_LENGTH(IFNULL(FixedID, '')))) = IFNULL(FixedID, '');
-            SET vNo = PM_fnNextID(vLast, FixedID, LenNo, IsFront);
+            CALL AD_spTransCode_Get('PM_tblCompare', 'EntryID', TransID, FixedID, LenNo, IsFront, vNo);
         END IF;
         INSERT INTO PM_tblCompare (MRowID, EntryID, EntryDate, CreatorID) VALUES (vID, vNo, EntryDate, IFNULL(CreatorID, ''));
     END IF;

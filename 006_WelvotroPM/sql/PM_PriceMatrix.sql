@@ -66,16 +66,10 @@ CREATE PROCEDURE PM_spPriceMatrix_Save(IN MRowID VARCHAR(20), IN MatrixID VARCHA
 BEGIN
     DECLARE vID VARCHAR(20) DEFAULT IFNULL(MRowID, '');
     DECLARE vNo VARCHAR(30) DEFAULT IFNULL(MatrixID, '');
-    DECLARE vLast INT;
     IF iSave = 2 OR vID = '' THEN
         SET vID = PM_fnNewID();
         IF IFNULL(IsAutoID, 0) THEN
-            SELECT MAX(CAST(IF(IsFront, SUBSTRING(q.MatrixID, CHAR_LENGTH(IFNULL(FixedID, '')) + 1),
-                                        LEFT(q.MatrixID, CHAR_LENGTH(q.MatrixID) - CHAR_LENGTH(IFNULL(FixedID, '')))) AS UNSIGNED)) INTO vLast
-              FROM PM_tblPriceMatrix q
-             WHERE CHAR_LENGTH(q.MatrixID) = CHAR_LENGTH(IFNULL(FixedID, '')) + IFNULL(LenNo, 4)
-               AND IF(IsFront, LEFT(q.MatrixID, CHAR_LENGTH(IFNULL(FixedID, ''))), RIGHT(q.MatrixID, CHAR_LENGTH(IFNULL(FixedID, '')))) = IFNULL(FixedID, '');
-            SET vNo = PM_fnNextID(vLast, FixedID, LenNo, IsFront);
+            CALL AD_spTransCode_Get('PM_tblPriceMatrix', 'MatrixID', '', FixedID, LenNo, IsFront, vNo);
         END IF;
         INSERT INTO PM_tblPriceMatrix (MRowID, MatrixID, Date1, Date2, CreatorID) VALUES (vID, vNo, Date1, Date2, IFNULL(CreatorID, ''));
     END IF;

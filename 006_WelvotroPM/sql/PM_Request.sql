@@ -113,16 +113,10 @@ CREATE PROCEDURE PM_spRequest_Save(IN MRowID VARCHAR(20), IN RequestID VARCHAR(3
 BEGIN
     DECLARE vID VARCHAR(20) DEFAULT IFNULL(MRowID, '');
     DECLARE vNo VARCHAR(30) DEFAULT IFNULL(RequestID, '');
-    DECLARE vLast INT;
     IF iSave = 2 OR vID = '' THEN
         SET vID = PM_fnNewID();
         IF IFNULL(IsAutoID, 0) THEN
-            SELECT MAX(CAST(IF(IsFront, SUBSTRING(r.RequestID, CHAR_LENGTH(IFNULL(FixedID, '')) + 1),
-                                        LEFT(r.RequestID, CHAR_LENGTH(r.RequestID) - CHAR_LENGTH(IFNULL(FixedID, '')))) AS UNSIGNED)) INTO vLast
-              FROM PM_tblRequest r
-             WHERE r.TransID = TransID AND CHAR_LENGTH(r.RequestID) = CHAR_LENGTH(IFNULL(FixedID, '')) + IFNULL(LenNo, 4)
-               AND IF(IsFront, LEFT(r.RequestID, CHAR_LENGTH(IFNULL(FixedID, ''))), RIGHT(r.RequestID, CHAR_LENGTH(IFNULL(FixedID, '')))) = IFNULL(FixedID, '');
-            SET vNo = PM_fnNextID(vLast, FixedID, LenNo, IsFront);
+            CALL AD_spTransCode_Get('PM_tblRequest', 'RequestID', TransID, FixedID, LenNo, IsFront, vNo);
         END IF;
         INSERT INTO PM_tblRequest (MRowID, RequestID, RequestDate, CreatorID) VALUES (vID, vNo, RequestDate, IFNULL(CreatorID, ''));
     END IF;

@@ -1,6 +1,6 @@
 -- Carrying the production costs to unfinished (MZ_frmEnding, MZ94): a general entry (TransID GJ, SysID MZ94) at Date2 that moves each
 -- cost centre's balance of 621, 622 and 627 in the period to the unfinished cost account (the 154 passed); a new run replaces the
--- entry of the same period, branch and data layer. Its number is FixedID before (IsFront) or after the next number of LenNo digits.
+-- entry of the same period, branch and data layer. Its number is FixedID with the next number of LenNo digits after it (IsFront: before it).
 
 DELIMITER //
 
@@ -24,7 +24,7 @@ BEGIN
     HAVING SUM(d.Debit - d.Credit) <> 0;
     IF EXISTS (SELECT 1 FROM MZ_ttEnding t) THEN
         SET vNo = LPAD((SELECT COUNT(*) + 1 FROM GA_tblEntry e WHERE e.TransID = 'GJ' AND e.SysID = 'MZ94'), IFNULL(NULLIF(LenNo, 0), 4), '0');
-        SET vNo = IF(IFNULL(IsFront, 1), CONCAT(IFNULL(FixedID, ''), vNo), CONCAT(vNo, IFNULL(FixedID, '')));
+        SET vNo = IF(IFNULL(IsFront, 0), CONCAT(vNo, IFNULL(FixedID, '')), CONCAT(IFNULL(FixedID, ''), vNo));
         INSERT INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, Memo1, Memo2, BranchID, TransID, iData, SysID, CreatorID)
         VALUES (vID, vNo, Date2, CONCAT('Kết chuyển chi phí dở dang, tháng: ', PeriodID), CONCAT('Costing, Period: ', PeriodID),
                 IFNULL(BranchID, ''), 'GJ', IFNULL(iData, 1), 'MZ94', IFNULL(UserID, ''));

@@ -110,18 +110,11 @@ CREATE TABLE EM_tblDocItem (
 
 DELIMITER //
 
--- The next number of a document: the highest number after (IsFront) or before FixedID among the codes of that form, plus one.
+-- The next number of a document, as AD_clsTransCode.GetNextID gives it: LenNo digits after FixedID (IsFront: before it).
 CREATE PROCEDURE EM_spNextID(IN TblName VARCHAR(64), IN ColName VARCHAR(64), IN FixedID VARCHAR(30), IN LenNo INT, IN IsFront BOOLEAN,
     OUT NewID VARCHAR(30))
 BEGIN
-    SET @EM_fix = IFNULL(FixedID, ''), @EM_len = IFNULL(NULLIF(LenNo, 0), 4), @EM_front = IFNULL(IsFront, 1), @EM_last = 0;
-    SET @EM_sql = CONCAT('SELECT IFNULL(MAX(CAST(IF(?, SUBSTRING(t.', ColName, ', CHAR_LENGTH(?) + 1), LEFT(t.', ColName, ', CHAR_LENGTH(t.', ColName,
-                         ') - CHAR_LENGTH(?))) AS UNSIGNED)), 0) INTO @EM_last FROM ', TblName, ' t WHERE CHAR_LENGTH(t.', ColName,
-                         ') = CHAR_LENGTH(?) + ? AND IF(?, LEFT(t.', ColName, ', CHAR_LENGTH(?)), RIGHT(t.', ColName, ', CHAR_LENGTH(?))) = ?');
-    PREPARE EM_stmt FROM @EM_sql;
-    EXECUTE EM_stmt USING @EM_front, @EM_fix, @EM_fix, @EM_fix, @EM_len, @EM_front, @EM_fix, @EM_fix, @EM_fix;
-    DEALLOCATE PREPARE EM_stmt;
-    SET NewID = IF(@EM_front, CONCAT(@EM_fix, LPAD(@EM_last + 1, @EM_len, '0')), CONCAT(LPAD(@EM_last + 1, @EM_len, '0'), @EM_fix));
+    CALL AD_spTransCode_Get(TblName, ColName, '', FixedID, IFNULL(NULLIF(LenNo, 0), 4), IFNULL(IsFront, 0), NewID);
 END //
 
 -- Plans ------------------------------------------------------------------------------------------------------

@@ -93,16 +93,10 @@ CREATE PROCEDURE MM_spRequire_Save(IN MRowID VARCHAR(20), IN RequireID VARCHAR(3
 BEGIN
     DECLARE vID VARCHAR(20) DEFAULT IFNULL(MRowID, '');
     DECLARE vNo VARCHAR(30) DEFAULT IFNULL(RequireID, '');
-    DECLARE vLast INT;
     IF iSave = 2 OR vID = '' THEN
         SET vID = PM_fnNewID();
         IF IFNULL(IsAutoID, 0) THEN
-            SELECT MAX(CAST(IF(IsFront, SUBSTRING(r.RequireID, CHAR_LENGTH(IFNULL(FixedID, '')) + 1),
-                                        LEFT(r.RequireID, CHAR_LENGTH(r.RequireID) - CHAR_LENGTH(IFNULL(FixedID, '')))) AS UNSIGNED)) INTO vLast
-              FROM MM_tblRequire r
-             WHERE r.TransID = TransID AND CHAR_LENGTH(r.RequireID) = CHAR_LENGTH(IFNULL(FixedID, '')) + IFNULL(LenNo, 4)
-               AND IF(IsFront, LEFT(r.RequireID, CHAR_LENGTH(IFNULL(FixedID, ''))), RIGHT(r.RequireID, CHAR_LENGTH(IFNULL(FixedID, '')))) = IFNULL(FixedID, '');
-            SET vNo = PM_fnNextID(vLast, FixedID, LenNo, IsFront);
+            CALL AD_spTransCode_Get('MM_tblRequire', 'RequireID', TransID, FixedID, LenNo, IsFront, vNo);
         END IF;
         INSERT INTO MM_tblRequire (MRowID, RequireID, RequireDate, CreatorID) VALUES (vID, vNo, RequireDate, IFNULL(CreatorID, ''));
     END IF;
