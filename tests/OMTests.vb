@@ -15,12 +15,12 @@ Public Class OMTests
         End With
     End Sub
 
-    Private Shared Function Rows(sql As String) As String()
+    Private Shared Function Rows(sql As String, Optional column As String = Nothing) As String()
         With JS_SVR
             .SqlCmdType = CommandType.Text
             .SqlText = sql
             .SqlParaClear()
-            Return .ReturnDataTable().Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray()
+            Return .ReturnDataTable().Rows.Cast(Of DataRow).Select(Function(r) CStr(If(column Is Nothing, r(0), r(column)))).ToArray()
         End With
     End Function
 
@@ -94,6 +94,20 @@ Public Class OMTests
         Exec("INSERT INTO MM_tblOrderF (RowID, MRowID, FItemID, UMID, QtyUM, QtyUM1, CostOM, AmtBefVat, DateTime2) VALUES ('T8OO1F', 'T8OO1', '" & Item & "', 'CAI', 100, 100, 90, 9000, CURDATE())")
         JS_dtAcct = Nothing : JS_dtVat = Nothing
         Exec("INSERT INTO MM_tblProductF (RowID, MRowID, MOMRowID, FItemID, UMID, QtyUM, QtyUM1, CostOM, AmtBefVat) VALUES ('T8OF1F', 'T8OF1', 'T8OO1', '" & Item & "', 'CAI', 40, 40, 90, 3600)")
+    End Sub
+
+    ' The materials of the order T8OO-1 at the vendor's outsourcing store T8OH: 150 of the fabric sent (OE) yesterday, 10 taken back
+    ' (OI) and 80 used by the receipt T8OF-1 today; the order needs 200 of it.
+    Private Shared Sub Held()
+        Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1, UMID, UMID1, Factor, Factor1, iItem, StoreID) VALUES ('T8OM', 'Vải thử', 'MET', 'MET', 1, 1, 2, 'T8OK')")
+        Exec("INSERT INTO CL_tblStoreList (StoreID, StoreName1, iStore) VALUES ('T8OH', 'Kho gia công thử', 1), ('T8OG', 'Kho nhà gia công thử', 2) ON DUPLICATE KEY UPDATE iStore = VALUES(iStore)")
+        Exec("DELETE FROM IM_tblMoveItem WHERE MRowID LIKE 'T8O_9'")
+        Exec("DELETE FROM MM_tblProductM WHERE MRowID = 'T8OF1' OR MItemID = 'T8OM'")
+        Exec("DELETE FROM MM_tblOrderM WHERE MRowID = 'T8OO1'")
+        Exec("INSERT INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, ObjectID, BranchID, TransID) VALUES ('T8OE9', 'T8OE-9', CURDATE() - INTERVAL 1 DAY, '" & Vendor & "', '" & JS_BranchID & "', 'OE'), ('T8OI9', 'T8OI-9', CURDATE(), '" & Vendor & "', '" & JS_BranchID & "', 'OI')")
+        Exec("INSERT INTO IM_tblMoveItem (RowID, MRowID, MOMRowID, ItemID, QtyUM1, StoreID1, StoreID2) VALUES ('T8OE9M', 'T8OE9', 'T8OO1', 'T8OM', 150, 'T8OK', 'T8OH'), ('T8OI9M', 'T8OI9', 'T8OO1', 'T8OM', 10, 'T8OH', 'T8OK')")
+        Exec("INSERT INTO MM_tblProductM (RowID, MRowID, MOMRowID, MItemID, QtyUM1, StoreID) VALUES ('T8OF1M', 'T8OF1', 'T8OO1', 'T8OM', 80, 'T8OH')")
+        Exec("INSERT INTO MM_tblOrderM (RowID, MRowID, MItemID, QtyUM1) VALUES ('T8OO1M', 'T8OO1', 'T8OM', 200)")
     End Sub
 
     Private Shared Sub Save(screen As Form)
@@ -230,9 +244,13 @@ Public Class OMTests
     <InlineData("OM48", "dgbGrid", "DocumentID", "T8OO-1", "AmtBefVat", "3600")>
     <InlineData("OM49", "dgbGrid", "DocumentID", "T8OF-1", "QtyOF", "40")>
     <InlineData("OM59", "dgvGrid", "DocumentID", "T8OO-1", "ProgPer", "40")>
+    <InlineData("OM41", "dgbGrid", "MItemID", "T8OM", "QtyOF", "80")>
+    <InlineData("OM42", "dgbGrid", "MItemID", "T8OM", "QtyEnd", "60")>
+    <InlineData("OM44", "dgbGrid", "MItemID", "T8OM", "QtyOO", "200")>
     Public Sub Report_ShowsTheReceiptAgainstItsOrder(code As String, grid As String, key As String, value As String, field As String, expected As String)
         Clear()
         Receipt()
+        Held()
         Dim screen = Session.Open(code)
         Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date1 = Today
         Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date2 = Today
@@ -240,6 +258,51 @@ Public Class OMTests
         Dim rows = Session.Find(Of GridView)(screen, grid)
         Dim row = Enumerable.Range(0, rows.RowCount).Single(Function(i) CStr(rows.GetRowCellValue(i, key)) = value)
         Assert.Equal(expected, CDec(rows.GetRowCellValue(row, field)).ToString("0.##"))
+    End Sub
+
+    ' OM44 by order: what the order still needs sent (200 needed, 150 sent, 10 taken back) and what its vendor holds of it (60 after 80
+    ' used), from any kind of store.
+    <Fact>
+    Public Sub CompareM_ByOrderGivesWhatIsLeftToSendAndWhatTheVendorHolds()
+        Clear()
+        Receipt()
+        Held()
+        Exec("UPDATE CL_tblStoreList SET iStore = 2 WHERE StoreID = 'T8OH'")
+        Dim screen = Session.Open("OM44")
+        Session.Find(Of Welvotro.AP.AP_Option2)(screen, "AP_Option21").Value = 2
+        Session.Enter(Session.Find(Of Control)(screen, "AP_OOListed1"), "txtID", "T8OO-1")
+        Session.Press(screen, "btnGrid")
+        Dim rows = Session.Find(Of GridView)(screen, "dgbGrid")
+        Assert.Equal("T8OO-1 T8OM 60 60", String.Join(" ", {"MOID", "MItemID", "QtyLeft", "QtyEnd"}.Select(Function(f) CStr(If(TypeOf rows.GetRowCellValue(0, f) Is Decimal, CDec(rows.GetRowCellValue(0, f)).ToString("0.##"), rows.GetRowCellValue(0, f))))))
+    End Sub
+
+    ' What a vendor holds: a return (OT) gives back the materials of its product; a store is counted under its own kind only (1 the
+    ' outsourcing stores, 2 the consignment ones, 3 both).
+    <Fact>
+    Public Sub MaterialEnd_CountsReturnsBackAndEachStoreUnderItsKind()
+        Clear()
+        Receipt()
+        Held()
+        Exec("INSERT INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, ObjectID, BranchID, TransID) VALUES ('T8OT9', 'T8OT-9', CURDATE(), '" & Vendor & "', '" & JS_BranchID & "', 'OT')")
+        Exec("INSERT INTO MM_tblProductM (RowID, MRowID, MOMRowID, MItemID, QtyUM1, StoreID) VALUES ('T8OT9M', 'T8OT9', 'T8OO1', 'T8OM', 20, 'T8OH'), ('T8OT9N', 'T8OT9', 'T8OO1', 'T8OM', 5, 'T8OG')")
+        Dim kept = Function(kind As Integer) Rows("CALL OM_rptMaterialEnd('', CURDATE(), '" & Vendor & "', '', 'T8OM', " & kind & ", 0, 1, 'T8OM')").Length.ToString() & " " &
+                                             String.Join(" ", Rows("SELECT CONCAT(StoreID, ' ', ROUND(QtyEnd)) FROM zT8OM_OM_tmpMaterialEnd1 ORDER BY StoreID"))
+        Assert.Equal("1 T8OH 80", kept(1))
+        Assert.Equal("1 T8OG 5", kept(2))
+        Assert.Equal("2 T8OG 5 T8OH 80", kept(3))
+    End Sub
+
+    ' A receipt's order lines (MM_spProductF_GMO, as OF's and OT's picker lists them) offer what is left to receive: the order's 100
+    ' less the 40 received plus the 10 returned.
+    <Fact>
+    Public Sub Product_OrderLinesLeftToReceiveCountReturnsBack()
+        Clear()
+        Receipt()
+        Exec("INSERT INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, ObjectID, BranchID, TransID) VALUES ('T8OT8', 'T8OT-8', CURDATE(), '" & Vendor & "', '" & JS_BranchID & "', 'OT')")
+        Exec("INSERT INTO MM_tblProductF (RowID, MRowID, MOMRowID, FItemID, UMID, QtyUM, QtyUM1) VALUES ('T8OT8F', 'T8OT8', 'T8OO1', '" & Item & "', 'CAI', 10, 10)")
+        Exec("DELETE FROM CZ_tblSelectedList WHERE SessionID = 'T8OM'")
+        Exec("INSERT INTO CZ_tblSelectedList (SessionID, MRowID) VALUES ('T8OM', 'T8OO1')")
+        Assert.Equal({"70"}, Rows("CALL MM_spProductF_GMO('T8OM', 'OF', '', 0)", "QtyUM1").Select(Function(q) CDec(q).ToString("0.##")).ToArray())
     End Sub
 
     ' Once an invoice bills all of a receipt's lines, the next invoice's picker no longer lists the receipt.

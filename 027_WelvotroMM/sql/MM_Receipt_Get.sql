@@ -1,5 +1,5 @@
 -- A product receipt's lines taken from its orders (MF from production orders, OM's OF/OT from outsourcing ones: MM_clsProduct,
--- MM_frmProductGMO): what each product line of an order still has to receive, its quantity less the other receipts' (not MRowID),
+-- MM_frmProductGMO): what each product line of an order still has to receive, its quantity less the other receipts' (not MRowID) plus the returns' (OT),
 -- in the order line's unit and at its price.
 
 DELIMITER //
@@ -14,7 +14,8 @@ BEGIN
     SELECT o.OrderID AS MOID, o.OrderDate, o.TransID AS TransMO, f.MRowID AS MOMRowID, f.SOMRowID, f.MPMRowID, f.SODRowID, f.StoreID,
            f.FItemID, f.FColorID, f.FSizeID, f.FItemID AS ItemID, f.FColorID AS ColorID, f.FSizeID AS SizeID, f.QtyUM1 AS QtyUM1MO,
            f.UMID, f.QtyUM AS QtyUMMO, f.CostOM,
-           (SELECT IFNULL(SUM(p.QtyUM1), 0) FROM MM_tblProductF p WHERE p.MOMRowID = f.MRowID AND p.FItemID = f.FItemID AND p.FColorID = f.FColorID
+           (SELECT IFNULL(SUM(IF(e.TransID = 'OT', -p.QtyUM1, p.QtyUM1)), 0) FROM MM_tblProductF p LEFT JOIN GA_tblEntry e ON e.MRowID = p.MRowID
+             WHERE p.MOMRowID = f.MRowID AND p.FItemID = f.FItemID AND p.FColorID = f.FColorID
                AND p.FSizeID = f.FSizeID AND p.IsScrap = 0 AND p.MRowID <> IFNULL(MRowID, '')) AS QtyUM1MF,
            IF(f.ViewF3ID = '', CONCAT(f.FItemID, '|', f.FColorID, '|', f.FSizeID), f.ViewF3ID) AS ViewF3ID, f.iRow
       FROM MM_tblOrderF f JOIN MM_tblOrder o ON o.MRowID = f.MRowID
