@@ -1,4 +1,4 @@
-Imports DevExpress.XtraGrid.Views.Grid
+﻿Imports DevExpress.XtraGrid.Views.Grid
 
 ' OM's outsourcing screens as the user drives them: the price sheet OP, its price taken by an order (OO) and set again on a
 ' period's orders (OM91), the invoice OV billing a receipt's lines.
@@ -478,6 +478,42 @@ Public Class OMTests
         lines = Session.Find(Of GridView)(reopened, "dgvItemF")
         Assert.Equal(Item & " 10", lines.GetRowCellValue(0, "FItemID") & " " & CDec(lines.GetRowCellValue(0, "QtyUM1")).ToString("0.##"))
         Assert.Equal("T8OM", CStr(Session.Find(Of GridView)(reopened, "dgvItemM").GetRowCellValue(0, "MItemID")))
+    End Sub
+
+    ' OM: a move takes 20 of the fabric sent out for the vendor's order T8OO-1 (150, none used yet) over to its order T8OO-2, whose norm
+    ' asks 50; the line pulled from the tools is saved under the move with both orders and comes back on reopen.
+    <Fact>
+    Public Sub Move_TakesAnOrdersMaterialToAnotherOrderAndItComesBackOnReopen()
+        Clear()
+        Receipt()
+        Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1, UMID, UMID1, Factor, Factor1, iItem, StoreID) VALUES ('T8OM', 'Vải thử', 'MET', 'MET', 1, 1, 2, 'T8OK')")
+        Exec("INSERT IGNORE INTO CL_tblStoreList (StoreID, StoreName1, iStore) VALUES ('T8OG', 'Kho nhà gia công thử', 2)")
+        Exec("DELETE FROM MM_tblMoveM WHERE MItemID = 'T8OM'")
+        Exec("DELETE FROM MM_tblMove WHERE ObjectID = '" & Vendor & "'")
+        Exec("DELETE FROM MM_tblProductM WHERE MItemID = 'T8OM'")
+        Exec("DELETE FROM MM_tblOrderM WHERE MRowID = 'T8OO2'")
+        Exec("REPLACE INTO IM_tblEntryItem (RowID, MRowID, MOMRowID, ItemID, QtyUM1, IsInput) VALUES ('T8OE1M', 'T8OE1', 'T8OO1', 'T8OM', 150, 0)")
+        Exec("INSERT INTO MM_tblOrder (MRowID, OrderID, OrderDate, ObjectID, BranchID, TransID, Memo1, StageID) VALUES ('T8OO2', 'T8OO-2', CURDATE(), '" & Vendor & "', '" & JS_BranchID & "', 'OO', 'Thử', 'T8OS')")
+        Exec("INSERT INTO MM_tblOrderM (RowID, MRowID, MItemID, QtyUM1) VALUES ('T8OO2M', 'T8OO2', 'T8OM', 50)")
+        Dim screen = Session.Open("OM")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "txtDocumentID", "T8MV-1")
+        Session.Enter(screen, "slkObjectID", Vendor)
+        Session.Enter(screen, "txtMemo1", "Điều chuyển thử")
+        Session.Enter(screen, "cmbStageID", "T8OS")
+        Session.Enter(screen, "txtMOID", "T8OO-1")
+        Invoke(Session.Find(Of Control)(screen, "btnMOID"), "OnClick", EventArgs.Empty)
+        Dim lines = Session.Find(Of GridView)(screen, "dgbItem")
+        lines.SetRowCellValue(0, "QtyUM1", 20D)
+        lines.SetRowCellValue(0, "StoreID", "T8OG")
+        ' The order to as the line's order picker (MM_frmMoveGMM) writes it.
+        lines.GetDataRow(0)("MOMRowID2") = "T8OO2"
+        lines.SetRowCellValue(0, "MOID2", "T8OO-2")
+        Save(screen)
+        Assert.Equal({"T8OO1 T8OO2 20"}, Rows("SELECT CONCAT(m.MOMRowID1, ' ', m.MOMRowID2, ' ', ROUND(m.QtyUM1)) FROM MM_tblMove v JOIN MM_tblMoveM m ON m.MRowID = v.MRowID WHERE v.ObjectID = '" & Vendor & "'"))
+        Dim reopened = Session.Open("OM")
+        Pick(reopened, "ObjectID", Vendor)
+        Assert.Equal("T8OO-2", CStr(Session.Find(Of GridView)(reopened, "dgbItem").GetRowCellValue(0, "MOID2")))
     End Sub
 
     ' OR: a requirement of 30 of the product from the vendor, numbered by the transaction's automatic number, its line taking the

@@ -170,6 +170,8 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('OMM', 'QtyUM3', 'QtyUM3', N'Số lượng 3', 90, 2, 2, 'N2', 12, 1, 1, 0),
 ('OMM', 'Remark1', 'Remark1', N'Ghi chú', 80, 4, 7, '', 13, 0, 1, 1),
 ('OMM', 'Remark2', 'Remark2', N'Ghi chú 2', 80, 4, 7, '', 14, 0, 1, 0),
+('OMM', 'MOID1', 'MOID1', N'Lệnh chuyển đi', 90, 4, 0, '', 15, 0, 0, 1),
+('OMM', 'MOID2', 'MOID2', N'Lệnh nhận', 90, 4, 7, '', 16, 0, 0, 1),
 ('OFF', 'FItemID', 'FItemID', N'Sản phẩm', 80, 4, 0, '', 0, 0, 0, 1),
 ('OFF', 'ItemName1', 'ItemName1', N'Tên sản phẩm', 200, 4, 0, '', 1, 0, 0, 1),
 ('OFF', 'FColorID', 'FColorID', N'Màu', 80, 4, 0, '', 2, 0, 0, 1),
