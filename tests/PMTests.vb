@@ -29,6 +29,50 @@ Public Class PMTests
         End With
     End Function
 
+    ' The reopened screen's list row whose field holds value, shown on the document page.
+    Private Shared Sub Pick(screen As Form, field As String, value As String)
+        Dim list = Session.Find(Of GridView)(screen, "dgvList")
+        list.FocusedRowHandle = Enumerable.Range(0, list.RowCount).Single(Function(i) CStr(list.GetRowCellValue(i, field)) = value)
+        If screen.Controls.Find("tabList", True).Any() Then Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabList").SelectedTabPage = Session.Find(Of DevExpress.XtraTab.XtraTabPage)(screen, "pageDoc")
+        Application.DoEvents()
+    End Sub
+
+    ' Prints the reopened screen's document as the layout (choice) and template picked in its print dialog, which the timer answers;
+    ' returns the text the preview shows.
+    Private Shared Function Print(reopened As Form, choice As String, template As String) As String
+        Dim timer As New Timer With {.Interval = 100}, failed As Exception = Nothing
+        AddHandler timer.Tick, Sub()
+                                   Dim dialog = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Visible AndAlso f.Name.StartsWith("PM_prtVoucher"))
+                                   If dialog Is Nothing Then Return
+                                   timer.Stop()
+                                   Try
+                                       Session.Enter(dialog, If(dialog.Controls.Find("optPrint", True).Any(), "optPrint", "optReport"), choice)
+                                       Session.Enter(dialog, "cmbReportID", template)
+                                       Session.Press(dialog, "btnPrint")
+                                   Catch ex As Exception
+                                       failed = ex
+                                   Finally
+                                       If dialog.DialogResult = DialogResult.None Then dialog.DialogResult = DialogResult.Cancel
+                                   End Try
+                               End Sub
+        timer.Start()
+        Session.Press(reopened, "btnPrint")
+        timer.Dispose()
+        If failed IsNot Nothing Then Throw failed
+        Dim preview = reopened.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single()
+        Assert.Equal(choice, preview.ParaFR.ReportID)
+        Dim texts As New List(Of String)
+        Dim walk As Action(Of Control) = Sub(c)
+                                             If TypeOf c Is DataGridView Then texts.AddRange(CType(c, DataGridView).Rows.Cast(Of DataGridViewRow).SelectMany(Function(r) r.Cells.Cast(Of DataGridViewCell).Select(Function(x) CStr(If(x.FormattedValue, "")))))
+                                             If TypeOf c Is Label Then texts.Add(c.Text)
+                                             For Each child As Control In c.Controls
+                                                 walk(child)
+                                             Next
+                                         End Sub
+        walk(preview)
+        Return String.Join(" ", texts)
+    End Function
+
     ' A vendor (also the staff), an item with its store and unit, the accounts the receipt's header asks for; the vendor's receipts
     ' cleared.
     Private Shared Sub Clear()
@@ -98,8 +142,11 @@ Public Class PMTests
         End Using
         Assert.Equal({"PI 5 100000 T9M10"}, Rows("SELECT CONCAT(e.TransID, ' ', CAST(i.QtyUM AS UNSIGNED), ' ', CAST(i.BaseAmtBefVat AS UNSIGNED), ' ', i.VatID) FROM PM_tblReceiveItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID WHERE e.ObjectID = '" & Vendor & "' AND e.DocumentID <> ''"))
         Dim saved = Rows("SELECT MRowID FROM GA_tblEntry WHERE ObjectID = '" & Vendor & "'")(0)
-        Dim list = Session.Find(Of GridView)(Session.Open("PI"), "dgvList")
-        Assert.Contains(saved, Enumerable.Range(0, list.RowCount).Select(Function(n) CStr(list.GetRowCellValue(n, "MRowID"))))
+        Dim reopened = Session.Open("PI")
+        Pick(reopened, "MRowID", saved)
+        ' Printed as the purchase note, its line goes to the preview.
+        Assert.Contains("Hàng nhập thử", Print(reopened, "PI1", "FRPMPI101"))
+        Assert.Equal({Item & " 5 100000"}, Rows("SELECT CONCAT(ItemID, ' ', ROUND(QtyUM), ' ', ROUND(BaseAmtBefVat)) FROM `z" & JS_OutputName & "_PM_tmpReceive`"))
     End Sub
 
     ' The invoice (PV) takes a receipt's lines and vendor by its number, at the receipt's prices, and saves them; the receipt is then
@@ -266,8 +313,11 @@ Public Class PMTests
         SavedEntry("PO", "slkObjectID=" & Vendor, "slkDebtObjID=" & Vendor, "slkStaffID=" & Vendor, "cmbPaymentID=T9MT", "txtMemo1=Đặt thử",
                    "ItemID=" & Item, "StoreID=" & Store, "UMID=KG", "VatID=T9M10", "QtyUM=4", "CostUM=15000")
         Assert.Equal({"4 60000"}, Rows("SELECT CONCAT(CAST(i.QtyUM AS UNSIGNED), ' ', CAST(i.BaseAmtBefVat AS UNSIGNED)) FROM PM_tblOrderItem i JOIN PM_tblOrder o ON o.MRowID = i.MRowID WHERE o.ObjectID = '" & Vendor & "'"))
-        Dim list = Session.Find(Of GridView)(Session.Open("PO"), "dgvList")
-        Assert.Contains(Vendor, Enumerable.Range(0, list.RowCount).Select(Function(n) CStr(list.GetRowCellValue(n, "ObjectID"))))
+        Dim reopened = Session.Open("PO")
+        Pick(reopened, "ObjectID", Vendor)
+        ' Printed as the purchase contract, its line goes to the preview.
+        Assert.Contains("Hàng nhập thử", Print(reopened, "PO2", "FRPMPO201"))
+        Assert.Equal({Item & " 4"}, Rows("SELECT CONCAT(ItemID, ' ', ROUND(QtyUM)) FROM `z" & JS_OutputName & "_PM_tmpOrder`"))
     End Sub
     ' A request entered on its screen saves its line under the next number and reopens in the list.
     <Fact>
@@ -278,8 +328,11 @@ Public Class PMTests
                    "ItemID=" & Item, "StoreID=" & Store, "DevDate=" & Today.ToString("s"), "QtyUM1=7")
         Dim saved = Rows("SELECT CONCAT(r.MRowID, ' ', CAST(i.QtyUM1 AS UNSIGNED)) FROM PM_tblRequestItem i JOIN PM_tblRequest r ON r.MRowID = i.MRowID WHERE r.StaffID = '" & Vendor & "'")
         Assert.Equal("7", saved.Single().Split(" "c)(1))
-        Dim list = Session.Find(Of GridView)(Session.Open("PR"), "dgvList")
-        Assert.Contains(saved(0).Split(" "c)(0), Enumerable.Range(0, list.RowCount).Select(Function(n) CStr(list.GetRowCellValue(n, "MRowID"))))
+        Dim reopened = Session.Open("PR")
+        Pick(reopened, "MRowID", saved(0).Split(" "c)(0))
+        ' Printed as the request with its stock, its line goes to the preview.
+        Assert.Contains("Hàng nhập thử", Print(reopened, "PR2", "FRPMPR201"))
+        Assert.Equal({Item & " 7"}, Rows("SELECT CONCAT(ItemID, ' ', ROUND(QtyUM1)) FROM `z" & JS_OutputName & "_PM_tmpRequest`"))
     End Sub
     ' A price comparison takes the line of the request whose number is typed, saves it with the vendor's quote, and reopens in the list.
     <Fact>
@@ -305,8 +358,11 @@ Public Class PMTests
         End Using
         Dim saved = Rows("SELECT CONCAT(c.MRowID, ' ', i.PRDRowID, ' ', CAST(i.QtyUM AS UNSIGNED), ' ', CAST(i.Unit1Cost AS UNSIGNED)) FROM PM_tblCompareItem i JOIN PM_tblCompare c ON c.MRowID = i.MRowID WHERE c.StaffID = '" & Vendor & "'")
         Assert.Equal("T9MPRD 6 12000", saved.Single().Substring(saved(0).IndexOf(" "c) + 1))
-        Dim list = Session.Find(Of GridView)(Session.Open("PC"), "dgvList")
-        Assert.Contains(saved(0).Split(" "c)(0), Enumerable.Range(0, list.RowCount).Select(Function(n) CStr(list.GetRowCellValue(n, "MRowID"))))
+        Dim reopened = Session.Open("PC")
+        Pick(reopened, "MRowID", saved(0).Split(" "c)(0))
+        ' Printed with the quotes, the vendor's quote goes to the preview beside the comparison.
+        Assert.Contains("Nhà cung cấp thử", Print(reopened, "PC2", "FRPMPC201"))
+        Assert.Equal({Item & " " & Vendor & " 12000"}, Rows("SELECT CONCAT(ItemID, ' ', VendorID, ' ', ROUND(UnitCost)) FROM `z" & JS_OutputName & "_PM_tmpCompareQuote`"))
     End Sub
     ' A vendor's price list entered on its screen saves its tier and reopens in the list.
     <Fact>
@@ -316,8 +372,42 @@ Public Class PMTests
         SavedEntry("PP", "slkObjectID=" & Vendor, "cmbOrglID=VND", "txtMemo1=Bảng giá thử", "ItemID=" & Item, "UMID=KG", "QtyUM=10", "UnitUM=21000")
         Dim saved = Rows("SELECT CONCAT(m.MRowID, ' ', CAST(i.QtyUM AS UNSIGNED), ' ', CAST(i.UnitUM AS UNSIGNED)) FROM PM_tblPriceMatrixItem i JOIN PM_tblPriceMatrix m ON m.MRowID = i.MRowID WHERE m.ObjectID = '" & Vendor & "'")
         Assert.Equal("10 21000", saved.Single().Substring(saved(0).IndexOf(" "c) + 1))
-        Dim list = Session.Find(Of GridView)(Session.Open("PP"), "dgvList")
-        Assert.Contains(saved(0).Split(" "c)(0), Enumerable.Range(0, list.RowCount).Select(Function(n) CStr(list.GetRowCellValue(n, "MRowID"))))
+        Dim reopened = Session.Open("PP")
+        Pick(reopened, "MRowID", saved(0).Split(" "c)(0))
+        ' Printed, its tier goes to the preview.
+        Session.Press(reopened, "btnPrint")
+        Assert.Equal("PP", reopened.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single().ParaFR.ReportID)
+        Assert.Equal({Item & " 10 21000"}, Rows("SELECT CONCAT(ItemID, ' ', ROUND(QtyUM), ' ', ROUND(UnitUM)) FROM `z" & JS_OutputName & "_PM_tmpPriceMatrix`"))
+    End Sub
+
+    ' A request printed as PR1 shows no stock, as PR2 the item's stock now, as PR3 that stock with what the open orders still bring (their
+    ' lines less what receipts took of them).
+    <Fact>
+    Public Sub RequestPrint_AddsTheStockAndWhatTheOrdersStillBring()
+        Exec("REPLACE INTO CL_tblItemList (ItemID, ItemName1, UMID, UMID1, Factor, Factor1, Factor3, iItem) VALUES ('T9MJ', 'Hàng tồn thử', 'KG', 'KG', 1, 1, 1, 1)")
+        Exec("REPLACE INTO IM_tblEntryItem (RowID, MRowID, ItemID, StoreID, QtyUM1, IsInput) VALUES ('T9MJS', 'T9MJS', 'T9MJ', '" & Store & "', 5, 1)")
+        Exec("REPLACE INTO PM_tblOrder (MRowID, OrderID, OrderDate, TransID) VALUES ('T9MJO', 'T9MJO', CURDATE(), 'PO')")
+        Exec("REPLACE INTO PM_tblOrderItem (RowID, MRowID, ItemID, QtyUM1) VALUES ('T9MJOD', 'T9MJO', 'T9MJ', 4)")
+        Exec("REPLACE INTO PM_tblReceiveItem (RowID, MRowID, PODRowID, ItemID, QtyUM1) VALUES ('T9MJR', 'T9MJR', 'T9MJOD', 'T9MJ', 1)")
+        Exec("REPLACE INTO PM_tblRequest (MRowID, RequestID, RequestDate, TransID) VALUES ('T9MJQ', 'T9MJQ', CURDATE(), 'PR')")
+        Exec("REPLACE INTO PM_tblRequestItem (RowID, MRowID, ItemID, QtyUM1) VALUES ('T9MJQD', 'T9MJQ', 'T9MJ', 2)")
+        Exec("REPLACE INTO CZ_tblSelectedList (SessionID, MRowID) VALUES ('T9MJQ', 'T9MJQ')")
+        Dim stock = Function(n As Integer)
+                        Exec("CALL PM_prtRequest('T9MJQ', " & n & ", '" & JS_OutputName & "')")
+                        Return Rows("SELECT CONCAT(ROUND(QtyUM1), ' ', ROUND(QtyStock)) FROM `z" & JS_OutputName & "_PM_tmpRequest`").Single()
+                    End Function
+        Assert.Equal({"2 0", "2 5", "2 8"}, {stock(1), stock(2), stock(3)})
+    End Sub
+
+    ' The cash payment of a receipt (PI's CP) prints by its number: the print's session holds no voucher.
+    <Fact>
+    Public Sub CashPayment_PrintsItsVoucherByNumber()
+        Clear()
+        Dim receipt = SavedDoc("PI", 2D, 25000D)
+        Exec("DELETE d, e FROM GA_tblEntry e LEFT JOIN GA_tblEntryDetail d ON d.MRowID = e.MRowID WHERE e.DocumentID = 'T9MCP1'")
+        Exec("CALL PM_spReceive_CP('CP', '" & receipt & "', '1111', 'T9MCP1', CURDATE(), 50000, '', '" & Vendor & "', '', 'Chi thử', '', 'ADMIN', '', 0, 0, 0)")
+        Exec("CALL CB_prtVoucher('T9MNONE', 'T9MCP1', '" & JS_OutputName & "')")
+        Assert.Equal({"331 50000 0", "1111 0 50000"}, Rows("SELECT CONCAT(AccountID, ' ', ROUND(Debit), ' ', ROUND(Credit)) FROM `z" & JS_OutputName & "_CB_tmpVoucher` WHERE DocumentID = 'T9MCP1' ORDER BY Debit DESC"))
     End Sub
 
     ' A production plan's line offers a request and an order what the requests, or the orders, have not yet taken of it.

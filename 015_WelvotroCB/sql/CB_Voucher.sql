@@ -162,6 +162,12 @@ BEGIN
     PREPARE CB_stmt FROM @CB_sql; EXECUTE CB_stmt USING @CB_Session, @CB_Entry, @CB_Entry; DEALLOCATE PREPARE CB_stmt;
 END //
 
+-- The voucher that a purchase receipt's cash or bank payment (PM_frmReceiveCP) saved as number EntryID, as CB_prtVoucher1 prints it.
+CREATE PROCEDURE CB_prtVoucher(IN SessionID VARCHAR(20), IN EntryID VARCHAR(50), IN OutputName VARCHAR(100))
+BEGIN
+    CALL CB_prtVoucher1(EntryID, SessionID, OutputName);
+END //
+
 DELIMITER ;
 
 DELIMITER //

@@ -1,0 +1,406 @@
+-- Start-up rows: the templates of PM's prints (FR_tblFastReport by ReportID) over the tables of PM_prtOrder, PM_prtRequest,
+-- PM_prtReceive, PM_prtCompare and PM_prtPriceMatrix (PM_Print.sql).
+INSERT INTO FR_tblFastReport (MRowID, ReportID, ReportName1, ReportName2, ReportTitle1, ReportTitle2, FolderName, FileName, FileSource, iRow) VALUES
+('FRPMPO101', 'PO1', N'Đơn đặt hàng', 'Purchase order', N'ĐƠN ĐẶT HÀNG', 'PURCHASE ORDER', 'PM', 'PM_prtOrder.frx', N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="PM_prtOrder">
+  <Dictionary>
+    <TableDataSource Name="DT1" ReferenceName="Data.DT1" DataType="System.Int32" Enabled="true"/>
+  </Dictionary>
+  <ReportPage Name="Page1">
+    <ReportTitleBand Name="ReportTitle1" Width="718.2" Height="28.35">
+      <TextObject Name="txtTitle" Width="718.2" Height="28.35" Text="ĐƠN ĐẶT HÀNG" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/>
+    </ReportTitleBand>
+    <ColumnHeaderBand Name="ColumnHeader1" Top="32.35" Width="718.2" Height="18.9">
+      <TextObject Name="txtHead11" Left="0.0" Width="89.8" Height="18.9" Text="Số đơn hàng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead12" Left="89.8" Width="89.8" Height="18.9" Text="Ngày" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead13" Left="179.6" Width="89.8" Height="18.9" Text="Nhà cung cấp" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead14" Left="269.4" Width="89.8" Height="18.9" Text="Mặt hàng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead15" Left="359.2" Width="89.8" Height="18.9" Text="Đvt" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead16" Left="449.0" Width="89.8" Height="18.9" Text="Số lượng" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead17" Left="538.8" Width="89.8" Height="18.9" Text="Đơn giá" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead18" Left="628.6" Width="89.8" Height="18.9" Text="Thành tiền" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+    </ColumnHeaderBand>
+    <DataBand Name="Data1" Top="55.25" Width="718.2" Height="18.9" DataSource="DT1">
+      <TextObject Name="txtData11" Left="0.0" Width="89.8" Height="18.9" Text="[DT1.OrderID]"/>
+      <TextObject Name="txtData12" Left="89.8" Width="89.8" Height="18.9" Text="[DT1.OrderDate]"/>
+      <TextObject Name="txtData13" Left="179.6" Width="89.8" Height="18.9" Text="[DT1.ObjectName1]"/>
+      <TextObject Name="txtData14" Left="269.4" Width="89.8" Height="18.9" Text="[DT1.ItemName1]"/>
+      <TextObject Name="txtData15" Left="359.2" Width="89.8" Height="18.9" Text="[DT1.UMID]"/>
+      <TextObject Name="txtData16" Left="449.0" Width="89.8" Height="18.9" Text="[DT1.QtyUM]" HorzAlign="Right"/>
+      <TextObject Name="txtData17" Left="538.8" Width="89.8" Height="18.9" Text="[DT1.CostUM]" HorzAlign="Right"/>
+      <TextObject Name="txtData18" Left="628.6" Width="89.8" Height="18.9" Text="[DT1.OrglAmtAftVat]" HorzAlign="Right"/>
+    </DataBand>
+  </ReportPage>
+</Report>', 1),
+('FRPMPO201', 'PO2', N'Hợp đồng mua hàng', 'Purchase contract', N'HỢP ĐỒNG MUA HÀNG', 'PURCHASE CONTRACT', 'PM', 'PM_prtOrder2.frx', N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="PM_prtOrder2">
+  <Dictionary>
+    <TableDataSource Name="DT1" ReferenceName="Data.DT1" DataType="System.Int32" Enabled="true"/>
+  </Dictionary>
+  <ReportPage Name="Page1">
+    <ReportTitleBand Name="ReportTitle1" Width="718.2" Height="28.35">
+      <TextObject Name="txtTitle" Width="718.2" Height="28.35" Text="HỢP ĐỒNG MUA HÀNG" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/>
+    </ReportTitleBand>
+    <ColumnHeaderBand Name="ColumnHeader1" Top="32.35" Width="718.2" Height="18.9">
+      <TextObject Name="txtHead11" Left="0.0" Width="89.8" Height="18.9" Text="Số đơn hàng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead12" Left="89.8" Width="89.8" Height="18.9" Text="Ngày" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead13" Left="179.6" Width="89.8" Height="18.9" Text="Nhà cung cấp" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead14" Left="269.4" Width="89.8" Height="18.9" Text="Mặt hàng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead15" Left="359.2" Width="89.8" Height="18.9" Text="Đvt" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead16" Left="449.0" Width="89.8" Height="18.9" Text="Số lượng" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead17" Left="538.8" Width="89.8" Height="18.9" Text="Đơn giá" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead18" Left="628.6" Width="89.8" Height="18.9" Text="Thành tiền" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+    </ColumnHeaderBand>
+    <DataBand Name="Data1" Top="55.25" Width="718.2" Height="18.9" DataSource="DT1">
+      <TextObject Name="txtData11" Left="0.0" Width="89.8" Height="18.9" Text="[DT1.OrderID]"/>
+      <TextObject Name="txtData12" Left="89.8" Width="89.8" Height="18.9" Text="[DT1.OrderDate]"/>
+      <TextObject Name="txtData13" Left="179.6" Width="89.8" Height="18.9" Text="[DT1.ObjectName1]"/>
+      <TextObject Name="txtData14" Left="269.4" Width="89.8" Height="18.9" Text="[DT1.ItemName1]"/>
+      <TextObject Name="txtData15" Left="359.2" Width="89.8" Height="18.9" Text="[DT1.UMID]"/>
+      <TextObject Name="txtData16" Left="449.0" Width="89.8" Height="18.9" Text="[DT1.QtyUM]" HorzAlign="Right"/>
+      <TextObject Name="txtData17" Left="538.8" Width="89.8" Height="18.9" Text="[DT1.CostUM]" HorzAlign="Right"/>
+      <TextObject Name="txtData18" Left="628.6" Width="89.8" Height="18.9" Text="[DT1.OrglAmtAftVat]" HorzAlign="Right"/>
+    </DataBand>
+  </ReportPage>
+</Report>', 1),
+('FRPMPR101', 'PR1', N'Yêu cầu mua hàng', 'Purchase request', N'PHIẾU YÊU CẦU MUA HÀNG', 'PURCHASE REQUEST', 'PM', 'PM_prtRequest.frx', N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="PM_prtRequest">
+  <Dictionary>
+    <TableDataSource Name="DT1" ReferenceName="Data.DT1" DataType="System.Int32" Enabled="true"/>
+  </Dictionary>
+  <ReportPage Name="Page1">
+    <ReportTitleBand Name="ReportTitle1" Width="718.2" Height="28.35">
+      <TextObject Name="txtTitle" Width="718.2" Height="28.35" Text="PHIẾU YÊU CẦU MUA HÀNG" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/>
+    </ReportTitleBand>
+    <ColumnHeaderBand Name="ColumnHeader1" Top="32.35" Width="718.2" Height="18.9">
+      <TextObject Name="txtHead11" Left="0.0" Width="102.6" Height="18.9" Text="Số phiếu" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead12" Left="102.6" Width="102.6" Height="18.9" Text="Ngày" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead13" Left="205.2" Width="102.6" Height="18.9" Text="Bộ phận" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead14" Left="307.8" Width="102.6" Height="18.9" Text="Mặt hàng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead15" Left="410.4" Width="102.6" Height="18.9" Text="Đvt" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead16" Left="513.0" Width="102.6" Height="18.9" Text="Số lượng" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead17" Left="615.6" Width="102.6" Height="18.9" Text="Ngày cần" Font="Tahoma, 8pt, style=Bold"/>
+    </ColumnHeaderBand>
+    <DataBand Name="Data1" Top="55.25" Width="718.2" Height="18.9" DataSource="DT1">
+      <TextObject Name="txtData11" Left="0.0" Width="102.6" Height="18.9" Text="[DT1.RequestID]"/>
+      <TextObject Name="txtData12" Left="102.6" Width="102.6" Height="18.9" Text="[DT1.RequestDate]"/>
+      <TextObject Name="txtData13" Left="205.2" Width="102.6" Height="18.9" Text="[DT1.DepartName]"/>
+      <TextObject Name="txtData14" Left="307.8" Width="102.6" Height="18.9" Text="[DT1.ItemName1]"/>
+      <TextObject Name="txtData15" Left="410.4" Width="102.6" Height="18.9" Text="[DT1.UMID1]"/>
+      <TextObject Name="txtData16" Left="513.0" Width="102.6" Height="18.9" Text="[DT1.QtyUM1]" HorzAlign="Right"/>
+      <TextObject Name="txtData17" Left="615.6" Width="102.6" Height="18.9" Text="[DT1.DevDate]"/>
+    </DataBand>
+  </ReportPage>
+</Report>', 1),
+('FRPMPR201', 'PR2', N'Yêu cầu mua hàng: tồn kho hiện tại', 'Purchase request with stock', N'PHIẾU YÊU CẦU MUA HÀNG', 'PURCHASE REQUEST', 'PM', 'PM_prtRequest2.frx', N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="PM_prtRequest2">
+  <Dictionary>
+    <TableDataSource Name="DT1" ReferenceName="Data.DT1" DataType="System.Int32" Enabled="true"/>
+  </Dictionary>
+  <ReportPage Name="Page1">
+    <ReportTitleBand Name="ReportTitle1" Width="718.2" Height="28.35">
+      <TextObject Name="txtTitle" Width="718.2" Height="28.35" Text="PHIẾU YÊU CẦU MUA HÀNG" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/>
+    </ReportTitleBand>
+    <ColumnHeaderBand Name="ColumnHeader1" Top="32.35" Width="718.2" Height="18.9">
+      <TextObject Name="txtHead11" Left="0.0" Width="89.8" Height="18.9" Text="Số phiếu" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead12" Left="89.8" Width="89.8" Height="18.9" Text="Ngày" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead13" Left="179.6" Width="89.8" Height="18.9" Text="Bộ phận" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead14" Left="269.4" Width="89.8" Height="18.9" Text="Mặt hàng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead15" Left="359.2" Width="89.8" Height="18.9" Text="Đvt" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead16" Left="449.0" Width="89.8" Height="18.9" Text="Số lượng" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead17" Left="538.8" Width="89.8" Height="18.9" Text="Ngày cần" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead18" Left="628.6" Width="89.8" Height="18.9" Text="Tồn kho" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+    </ColumnHeaderBand>
+    <DataBand Name="Data1" Top="55.25" Width="718.2" Height="18.9" DataSource="DT1">
+      <TextObject Name="txtData11" Left="0.0" Width="89.8" Height="18.9" Text="[DT1.RequestID]"/>
+      <TextObject Name="txtData12" Left="89.8" Width="89.8" Height="18.9" Text="[DT1.RequestDate]"/>
+      <TextObject Name="txtData13" Left="179.6" Width="89.8" Height="18.9" Text="[DT1.DepartName]"/>
+      <TextObject Name="txtData14" Left="269.4" Width="89.8" Height="18.9" Text="[DT1.ItemName1]"/>
+      <TextObject Name="txtData15" Left="359.2" Width="89.8" Height="18.9" Text="[DT1.UMID1]"/>
+      <TextObject Name="txtData16" Left="449.0" Width="89.8" Height="18.9" Text="[DT1.QtyUM1]" HorzAlign="Right"/>
+      <TextObject Name="txtData17" Left="538.8" Width="89.8" Height="18.9" Text="[DT1.DevDate]"/>
+      <TextObject Name="txtData18" Left="628.6" Width="89.8" Height="18.9" Text="[DT1.QtyStock]" HorzAlign="Right"/>
+    </DataBand>
+  </ReportPage>
+</Report>', 1),
+('FRPMPR301', 'PR3', N'Yêu cầu mua hàng: tồn kho tạm tính', 'Purchase request with stock on order', N'PHIẾU YÊU CẦU MUA HÀNG', 'PURCHASE REQUEST', 'PM', 'PM_prtRequest3.frx', N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="PM_prtRequest3">
+  <Dictionary>
+    <TableDataSource Name="DT1" ReferenceName="Data.DT1" DataType="System.Int32" Enabled="true"/>
+  </Dictionary>
+  <ReportPage Name="Page1">
+    <ReportTitleBand Name="ReportTitle1" Width="718.2" Height="28.35">
+      <TextObject Name="txtTitle" Width="718.2" Height="28.35" Text="PHIẾU YÊU CẦU MUA HÀNG" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/>
+    </ReportTitleBand>
+    <ColumnHeaderBand Name="ColumnHeader1" Top="32.35" Width="718.2" Height="18.9">
+      <TextObject Name="txtHead11" Left="0.0" Width="89.8" Height="18.9" Text="Số phiếu" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead12" Left="89.8" Width="89.8" Height="18.9" Text="Ngày" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead13" Left="179.6" Width="89.8" Height="18.9" Text="Bộ phận" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead14" Left="269.4" Width="89.8" Height="18.9" Text="Mặt hàng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead15" Left="359.2" Width="89.8" Height="18.9" Text="Đvt" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead16" Left="449.0" Width="89.8" Height="18.9" Text="Số lượng" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead17" Left="538.8" Width="89.8" Height="18.9" Text="Ngày cần" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead18" Left="628.6" Width="89.8" Height="18.9" Text="Tồn tạm tính" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+    </ColumnHeaderBand>
+    <DataBand Name="Data1" Top="55.25" Width="718.2" Height="18.9" DataSource="DT1">
+      <TextObject Name="txtData11" Left="0.0" Width="89.8" Height="18.9" Text="[DT1.RequestID]"/>
+      <TextObject Name="txtData12" Left="89.8" Width="89.8" Height="18.9" Text="[DT1.RequestDate]"/>
+      <TextObject Name="txtData13" Left="179.6" Width="89.8" Height="18.9" Text="[DT1.DepartName]"/>
+      <TextObject Name="txtData14" Left="269.4" Width="89.8" Height="18.9" Text="[DT1.ItemName1]"/>
+      <TextObject Name="txtData15" Left="359.2" Width="89.8" Height="18.9" Text="[DT1.UMID1]"/>
+      <TextObject Name="txtData16" Left="449.0" Width="89.8" Height="18.9" Text="[DT1.QtyUM1]" HorzAlign="Right"/>
+      <TextObject Name="txtData17" Left="538.8" Width="89.8" Height="18.9" Text="[DT1.DevDate]"/>
+      <TextObject Name="txtData18" Left="628.6" Width="89.8" Height="18.9" Text="[DT1.QtyStock]" HorzAlign="Right"/>
+    </DataBand>
+  </ReportPage>
+</Report>', 1),
+('FRPMPC101', 'PC1', N'Phiếu so sánh giá', 'Price comparison', N'PHIẾU SO SÁNH GIÁ', 'PRICE COMPARISON', 'PM', 'PM_prtCompare.frx', N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="PM_prtCompare">
+  <Dictionary>
+    <TableDataSource Name="DT1" ReferenceName="Data.DT1" DataType="System.Int32" Enabled="true"/>
+  </Dictionary>
+  <ReportPage Name="Page1">
+    <ReportTitleBand Name="ReportTitle1" Width="718.2" Height="28.35">
+      <TextObject Name="txtTitle" Width="718.2" Height="28.35" Text="PHIẾU SO SÁNH GIÁ" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/>
+    </ReportTitleBand>
+    <ColumnHeaderBand Name="ColumnHeader1" Top="32.35" Width="718.2" Height="18.9">
+      <TextObject Name="txtHead11" Left="0.0" Width="71.8" Height="18.9" Text="Số phiếu" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead12" Left="71.8" Width="71.8" Height="18.9" Text="Mặt hàng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead13" Left="143.6" Width="71.8" Height="18.9" Text="Số lượng" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead14" Left="215.4" Width="71.8" Height="18.9" Text="NCC 1" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead15" Left="287.2" Width="71.8" Height="18.9" Text="Giá 1" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead16" Left="359.0" Width="71.8" Height="18.9" Text="NCC 2" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead17" Left="430.8" Width="71.8" Height="18.9" Text="Giá 2" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead18" Left="502.6" Width="71.8" Height="18.9" Text="NCC 3" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead19" Left="574.4" Width="71.8" Height="18.9" Text="Giá 3" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead110" Left="646.2" Width="71.8" Height="18.9" Text="Chọn" Font="Tahoma, 8pt, style=Bold"/>
+    </ColumnHeaderBand>
+    <DataBand Name="Data1" Top="55.25" Width="718.2" Height="18.9" DataSource="DT1">
+      <TextObject Name="txtData11" Left="0.0" Width="71.8" Height="18.9" Text="[DT1.EntryID]"/>
+      <TextObject Name="txtData12" Left="71.8" Width="71.8" Height="18.9" Text="[DT1.ItemName1]"/>
+      <TextObject Name="txtData13" Left="143.6" Width="71.8" Height="18.9" Text="[DT1.QtyUM]" HorzAlign="Right"/>
+      <TextObject Name="txtData14" Left="215.4" Width="71.8" Height="18.9" Text="[DT1.Vendor1Name]"/>
+      <TextObject Name="txtData15" Left="287.2" Width="71.8" Height="18.9" Text="[DT1.Unit1Cost]" HorzAlign="Right"/>
+      <TextObject Name="txtData16" Left="359.0" Width="71.8" Height="18.9" Text="[DT1.Vendor2Name]"/>
+      <TextObject Name="txtData17" Left="430.8" Width="71.8" Height="18.9" Text="[DT1.Unit2Cost]" HorzAlign="Right"/>
+      <TextObject Name="txtData18" Left="502.6" Width="71.8" Height="18.9" Text="[DT1.Vendor3Name]"/>
+      <TextObject Name="txtData19" Left="574.4" Width="71.8" Height="18.9" Text="[DT1.Unit3Cost]" HorzAlign="Right"/>
+      <TextObject Name="txtData110" Left="646.2" Width="71.8" Height="18.9" Text="[DT1.VendorID]"/>
+    </DataBand>
+  </ReportPage>
+</Report>', 1),
+('FRPMPC201', 'PC2', N'So sánh giá kèm báo giá', 'Price comparison with quotes', N'PHIẾU SO SÁNH GIÁ', 'PRICE COMPARISON', 'PM', 'PM_prtCompare2.frx', N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="PM_prtCompare2">
+  <Dictionary>
+    <TableDataSource Name="DT1" ReferenceName="Data.DT1" DataType="System.Int32" Enabled="true"/>
+    <TableDataSource Name="DT2" ReferenceName="Data.DT2" DataType="System.Int32" Enabled="true"/>
+  </Dictionary>
+  <ReportPage Name="Page1">
+    <ReportTitleBand Name="ReportTitle1" Width="718.2" Height="28.35">
+      <TextObject Name="txtTitle" Width="718.2" Height="28.35" Text="PHIẾU SO SÁNH GIÁ" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/>
+    </ReportTitleBand>
+    <ColumnHeaderBand Name="ColumnHeader1" Top="32.35" Width="718.2" Height="18.9">
+      <TextObject Name="txtHead11" Left="0.0" Width="71.8" Height="18.9" Text="Số phiếu" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead12" Left="71.8" Width="71.8" Height="18.9" Text="Mặt hàng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead13" Left="143.6" Width="71.8" Height="18.9" Text="Số lượng" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead14" Left="215.4" Width="71.8" Height="18.9" Text="NCC 1" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead15" Left="287.2" Width="71.8" Height="18.9" Text="Giá 1" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead16" Left="359.0" Width="71.8" Height="18.9" Text="NCC 2" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead17" Left="430.8" Width="71.8" Height="18.9" Text="Giá 2" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead18" Left="502.6" Width="71.8" Height="18.9" Text="NCC 3" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead19" Left="574.4" Width="71.8" Height="18.9" Text="Giá 3" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead110" Left="646.2" Width="71.8" Height="18.9" Text="Chọn" Font="Tahoma, 8pt, style=Bold"/>
+    </ColumnHeaderBand>
+    <DataBand Name="Data1" Top="55.25" Width="718.2" Height="18.9" DataSource="DT1">
+      <TextObject Name="txtData11" Left="0.0" Width="71.8" Height="18.9" Text="[DT1.EntryID]"/>
+      <TextObject Name="txtData12" Left="71.8" Width="71.8" Height="18.9" Text="[DT1.ItemName1]"/>
+      <TextObject Name="txtData13" Left="143.6" Width="71.8" Height="18.9" Text="[DT1.QtyUM]" HorzAlign="Right"/>
+      <TextObject Name="txtData14" Left="215.4" Width="71.8" Height="18.9" Text="[DT1.Vendor1Name]"/>
+      <TextObject Name="txtData15" Left="287.2" Width="71.8" Height="18.9" Text="[DT1.Unit1Cost]" HorzAlign="Right"/>
+      <TextObject Name="txtData16" Left="359.0" Width="71.8" Height="18.9" Text="[DT1.Vendor2Name]"/>
+      <TextObject Name="txtData17" Left="430.8" Width="71.8" Height="18.9" Text="[DT1.Unit2Cost]" HorzAlign="Right"/>
+      <TextObject Name="txtData18" Left="502.6" Width="71.8" Height="18.9" Text="[DT1.Vendor3Name]"/>
+      <TextObject Name="txtData19" Left="574.4" Width="71.8" Height="18.9" Text="[DT1.Unit3Cost]" HorzAlign="Right"/>
+      <TextObject Name="txtData110" Left="646.2" Width="71.8" Height="18.9" Text="[DT1.VendorID]"/>
+    </DataBand>
+    <ColumnHeaderBand Name="ColumnHeader2" Top="78.15" Width="718.2" Height="18.9">
+      <TextObject Name="txtHead21" Left="0.0" Width="143.6" Height="18.9" Text="Số phiếu" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead22" Left="143.6" Width="143.6" Height="18.9" Text="Mặt hàng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead23" Left="287.2" Width="143.6" Height="18.9" Text="Nhà cung cấp" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead24" Left="430.8" Width="143.6" Height="18.9" Text="Số lượng" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead25" Left="574.4" Width="143.6" Height="18.9" Text="Đơn giá" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+    </ColumnHeaderBand>
+    <DataBand Name="Data2" Top="101.05" Width="718.2" Height="18.9" DataSource="DT2">
+      <TextObject Name="txtData21" Left="0.0" Width="143.6" Height="18.9" Text="[DT2.EntryID]"/>
+      <TextObject Name="txtData22" Left="143.6" Width="143.6" Height="18.9" Text="[DT2.ItemName1]"/>
+      <TextObject Name="txtData23" Left="287.2" Width="143.6" Height="18.9" Text="[DT2.VendorName]"/>
+      <TextObject Name="txtData24" Left="430.8" Width="143.6" Height="18.9" Text="[DT2.QtyUM]" HorzAlign="Right"/>
+      <TextObject Name="txtData25" Left="574.4" Width="143.6" Height="18.9" Text="[DT2.UnitCost]" HorzAlign="Right"/>
+    </DataBand>
+  </ReportPage>
+</Report>', 1),
+('FRPMPI101', 'PI1', N'Phiếu mua hàng', 'Purchase note', N'PHIẾU MUA HÀNG', 'PURCHASE NOTE', 'PM', 'PM_prtReceive.frx', N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="PM_prtReceive">
+  <Dictionary>
+    <TableDataSource Name="DT1" ReferenceName="Data.DT1" DataType="System.Int32" Enabled="true"/>
+  </Dictionary>
+  <ReportPage Name="Page1">
+    <ReportTitleBand Name="ReportTitle1" Width="718.2" Height="28.35">
+      <TextObject Name="txtTitle" Width="718.2" Height="28.35" Text="PHIẾU MUA HÀNG" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/>
+    </ReportTitleBand>
+    <ColumnHeaderBand Name="ColumnHeader1" Top="32.35" Width="718.2" Height="18.9">
+      <TextObject Name="txtHead11" Left="0.0" Width="89.8" Height="18.9" Text="Số CT" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead12" Left="89.8" Width="89.8" Height="18.9" Text="Ngày" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead13" Left="179.6" Width="89.8" Height="18.9" Text="Nhà cung cấp" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead14" Left="269.4" Width="89.8" Height="18.9" Text="Mặt hàng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead15" Left="359.2" Width="89.8" Height="18.9" Text="Đvt" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead16" Left="449.0" Width="89.8" Height="18.9" Text="Số lượng" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead17" Left="538.8" Width="89.8" Height="18.9" Text="Đơn giá" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead18" Left="628.6" Width="89.8" Height="18.9" Text="Thành tiền" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+    </ColumnHeaderBand>
+    <DataBand Name="Data1" Top="55.25" Width="718.2" Height="18.9" DataSource="DT1">
+      <TextObject Name="txtData11" Left="0.0" Width="89.8" Height="18.9" Text="[DT1.DocumentID]"/>
+      <TextObject Name="txtData12" Left="89.8" Width="89.8" Height="18.9" Text="[DT1.DocumentDate]"/>
+      <TextObject Name="txtData13" Left="179.6" Width="89.8" Height="18.9" Text="[DT1.ObjectName1]"/>
+      <TextObject Name="txtData14" Left="269.4" Width="89.8" Height="18.9" Text="[DT1.ItemName1]"/>
+      <TextObject Name="txtData15" Left="359.2" Width="89.8" Height="18.9" Text="[DT1.UMID]"/>
+      <TextObject Name="txtData16" Left="449.0" Width="89.8" Height="18.9" Text="[DT1.QtyUM]" HorzAlign="Right"/>
+      <TextObject Name="txtData17" Left="538.8" Width="89.8" Height="18.9" Text="[DT1.CostUM]" HorzAlign="Right"/>
+      <TextObject Name="txtData18" Left="628.6" Width="89.8" Height="18.9" Text="[DT1.BaseAmtAftVat]" HorzAlign="Right"/>
+    </DataBand>
+  </ReportPage>
+</Report>', 1),
+('FRPMPI201', 'PI2', N'Phiếu nhập kho', 'Stock receipt', N'PHIẾU NHẬP KHO', 'STOCK RECEIPT', 'PM', 'PM_prtReceive2.frx', N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="PM_prtReceive2">
+  <Dictionary>
+    <TableDataSource Name="DT1" ReferenceName="Data.DT1" DataType="System.Int32" Enabled="true"/>
+  </Dictionary>
+  <ReportPage Name="Page1">
+    <ReportTitleBand Name="ReportTitle1" Width="718.2" Height="28.35">
+      <TextObject Name="txtTitle" Width="718.2" Height="28.35" Text="PHIẾU NHẬP KHO" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/>
+    </ReportTitleBand>
+    <ColumnHeaderBand Name="ColumnHeader1" Top="32.35" Width="718.2" Height="18.9">
+      <TextObject Name="txtHead11" Left="0.0" Width="102.6" Height="18.9" Text="Số CT" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead12" Left="102.6" Width="102.6" Height="18.9" Text="Ngày" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead13" Left="205.2" Width="102.6" Height="18.9" Text="Kho" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead14" Left="307.8" Width="102.6" Height="18.9" Text="Mã hàng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead15" Left="410.4" Width="102.6" Height="18.9" Text="Mặt hàng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead16" Left="513.0" Width="102.6" Height="18.9" Text="Đvt" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead17" Left="615.6" Width="102.6" Height="18.9" Text="Số lượng" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+    </ColumnHeaderBand>
+    <DataBand Name="Data1" Top="55.25" Width="718.2" Height="18.9" DataSource="DT1">
+      <TextObject Name="txtData11" Left="0.0" Width="102.6" Height="18.9" Text="[DT1.DocumentID]"/>
+      <TextObject Name="txtData12" Left="102.6" Width="102.6" Height="18.9" Text="[DT1.DocumentDate]"/>
+      <TextObject Name="txtData13" Left="205.2" Width="102.6" Height="18.9" Text="[DT1.StoreID]"/>
+      <TextObject Name="txtData14" Left="307.8" Width="102.6" Height="18.9" Text="[DT1.ItemID]"/>
+      <TextObject Name="txtData15" Left="410.4" Width="102.6" Height="18.9" Text="[DT1.ItemName1]"/>
+      <TextObject Name="txtData16" Left="513.0" Width="102.6" Height="18.9" Text="[DT1.UMID]"/>
+      <TextObject Name="txtData17" Left="615.6" Width="102.6" Height="18.9" Text="[DT1.QtyUM]" HorzAlign="Right"/>
+    </DataBand>
+  </ReportPage>
+</Report>', 1),
+('FRPMPT101', 'PT1', N'Phiếu trả hàng', 'Purchase return', N'PHIẾU XUẤT TRẢ HÀNG', 'PURCHASE RETURN', 'PM', 'PM_prtReturn.frx', N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="PM_prtReturn">
+  <Dictionary>
+    <TableDataSource Name="DT1" ReferenceName="Data.DT1" DataType="System.Int32" Enabled="true"/>
+  </Dictionary>
+  <ReportPage Name="Page1">
+    <ReportTitleBand Name="ReportTitle1" Width="718.2" Height="28.35">
+      <TextObject Name="txtTitle" Width="718.2" Height="28.35" Text="PHIẾU XUẤT TRẢ HÀNG" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/>
+    </ReportTitleBand>
+    <ColumnHeaderBand Name="ColumnHeader1" Top="32.35" Width="718.2" Height="18.9">
+      <TextObject Name="txtHead11" Left="0.0" Width="89.8" Height="18.9" Text="Số CT" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead12" Left="89.8" Width="89.8" Height="18.9" Text="Ngày" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead13" Left="179.6" Width="89.8" Height="18.9" Text="Nhà cung cấp" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead14" Left="269.4" Width="89.8" Height="18.9" Text="Mặt hàng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead15" Left="359.2" Width="89.8" Height="18.9" Text="Đvt" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead16" Left="449.0" Width="89.8" Height="18.9" Text="Số lượng" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead17" Left="538.8" Width="89.8" Height="18.9" Text="Đơn giá" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead18" Left="628.6" Width="89.8" Height="18.9" Text="Thành tiền" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+    </ColumnHeaderBand>
+    <DataBand Name="Data1" Top="55.25" Width="718.2" Height="18.9" DataSource="DT1">
+      <TextObject Name="txtData11" Left="0.0" Width="89.8" Height="18.9" Text="[DT1.DocumentID]"/>
+      <TextObject Name="txtData12" Left="89.8" Width="89.8" Height="18.9" Text="[DT1.DocumentDate]"/>
+      <TextObject Name="txtData13" Left="179.6" Width="89.8" Height="18.9" Text="[DT1.ObjectName1]"/>
+      <TextObject Name="txtData14" Left="269.4" Width="89.8" Height="18.9" Text="[DT1.ItemName1]"/>
+      <TextObject Name="txtData15" Left="359.2" Width="89.8" Height="18.9" Text="[DT1.UMID]"/>
+      <TextObject Name="txtData16" Left="449.0" Width="89.8" Height="18.9" Text="[DT1.QtyUM]" HorzAlign="Right"/>
+      <TextObject Name="txtData17" Left="538.8" Width="89.8" Height="18.9" Text="[DT1.CostUM]" HorzAlign="Right"/>
+      <TextObject Name="txtData18" Left="628.6" Width="89.8" Height="18.9" Text="[DT1.BaseAmtAftVat]" HorzAlign="Right"/>
+    </DataBand>
+  </ReportPage>
+</Report>', 1),
+('FRPMPT201', 'PT2', N'Phiếu xuất kho', 'Stock issue', N'PHIẾU XUẤT KHO', 'STOCK ISSUE', 'PM', 'PM_prtReturn2.frx', N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="PM_prtReturn2">
+  <Dictionary>
+    <TableDataSource Name="DT1" ReferenceName="Data.DT1" DataType="System.Int32" Enabled="true"/>
+  </Dictionary>
+  <ReportPage Name="Page1">
+    <ReportTitleBand Name="ReportTitle1" Width="718.2" Height="28.35">
+      <TextObject Name="txtTitle" Width="718.2" Height="28.35" Text="PHIẾU XUẤT KHO" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/>
+    </ReportTitleBand>
+    <ColumnHeaderBand Name="ColumnHeader1" Top="32.35" Width="718.2" Height="18.9">
+      <TextObject Name="txtHead11" Left="0.0" Width="102.6" Height="18.9" Text="Số CT" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead12" Left="102.6" Width="102.6" Height="18.9" Text="Ngày" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead13" Left="205.2" Width="102.6" Height="18.9" Text="Kho" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead14" Left="307.8" Width="102.6" Height="18.9" Text="Mã hàng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead15" Left="410.4" Width="102.6" Height="18.9" Text="Mặt hàng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead16" Left="513.0" Width="102.6" Height="18.9" Text="Đvt" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead17" Left="615.6" Width="102.6" Height="18.9" Text="Số lượng" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+    </ColumnHeaderBand>
+    <DataBand Name="Data1" Top="55.25" Width="718.2" Height="18.9" DataSource="DT1">
+      <TextObject Name="txtData11" Left="0.0" Width="102.6" Height="18.9" Text="[DT1.DocumentID]"/>
+      <TextObject Name="txtData12" Left="102.6" Width="102.6" Height="18.9" Text="[DT1.DocumentDate]"/>
+      <TextObject Name="txtData13" Left="205.2" Width="102.6" Height="18.9" Text="[DT1.StoreID]"/>
+      <TextObject Name="txtData14" Left="307.8" Width="102.6" Height="18.9" Text="[DT1.ItemID]"/>
+      <TextObject Name="txtData15" Left="410.4" Width="102.6" Height="18.9" Text="[DT1.ItemName1]"/>
+      <TextObject Name="txtData16" Left="513.0" Width="102.6" Height="18.9" Text="[DT1.UMID]"/>
+      <TextObject Name="txtData17" Left="615.6" Width="102.6" Height="18.9" Text="[DT1.QtyUM]" HorzAlign="Right"/>
+    </DataBand>
+  </ReportPage>
+</Report>', 1),
+('FRPMPP01', 'PP', N'Bảng giá hàng mua', 'Purchase price list', N'BẢNG GIÁ HÀNG MUA', 'PURCHASE PRICE LIST', 'PM', 'PM_prtPriceMatrix.frx', N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="PM_prtPriceMatrix">
+  <Dictionary>
+    <TableDataSource Name="DT1" ReferenceName="Data.DT1" DataType="System.Int32" Enabled="true"/>
+  </Dictionary>
+  <ReportPage Name="Page1">
+    <ReportTitleBand Name="ReportTitle1" Width="718.2" Height="28.35">
+      <TextObject Name="txtTitle" Width="718.2" Height="28.35" Text="BẢNG GIÁ HÀNG MUA" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/>
+    </ReportTitleBand>
+    <ColumnHeaderBand Name="ColumnHeader1" Top="32.35" Width="718.2" Height="18.9">
+      <TextObject Name="txtHead11" Left="0.0" Width="89.8" Height="18.9" Text="Số bảng giá" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead12" Left="89.8" Width="89.8" Height="18.9" Text="Nhà cung cấp" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead13" Left="179.6" Width="89.8" Height="18.9" Text="Từ ngày" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead14" Left="269.4" Width="89.8" Height="18.9" Text="Đến ngày" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead15" Left="359.2" Width="89.8" Height="18.9" Text="Mặt hàng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead16" Left="449.0" Width="89.8" Height="18.9" Text="Đvt" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead17" Left="538.8" Width="89.8" Height="18.9" Text="Từ số lượng" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead18" Left="628.6" Width="89.8" Height="18.9" Text="Đơn giá" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+    </ColumnHeaderBand>
+    <DataBand Name="Data1" Top="55.25" Width="718.2" Height="18.9" DataSource="DT1">
+      <TextObject Name="txtData11" Left="0.0" Width="89.8" Height="18.9" Text="[DT1.MatrixID]"/>
+      <TextObject Name="txtData12" Left="89.8" Width="89.8" Height="18.9" Text="[DT1.ObjectName1]"/>
+      <TextObject Name="txtData13" Left="179.6" Width="89.8" Height="18.9" Text="[DT1.Date1]"/>
+      <TextObject Name="txtData14" Left="269.4" Width="89.8" Height="18.9" Text="[DT1.Date2]"/>
+      <TextObject Name="txtData15" Left="359.2" Width="89.8" Height="18.9" Text="[DT1.ItemName1]"/>
+      <TextObject Name="txtData16" Left="449.0" Width="89.8" Height="18.9" Text="[DT1.UMID]"/>
+      <TextObject Name="txtData17" Left="538.8" Width="89.8" Height="18.9" Text="[DT1.QtyUM]" HorzAlign="Right"/>
+      <TextObject Name="txtData18" Left="628.6" Width="89.8" Height="18.9" Text="[DT1.UnitUM]" HorzAlign="Right"/>
+    </DataBand>
+  </ReportPage>
+</Report>', 1);
+INSERT INTO FR_tblFastReportSQL (MRowID, DataID, SQLQuery, IsPivot) VALUES
+('FRPMPO101', 'DT1', 'SELECT * FROM [z@OutputName_PM_tmpOrder] ORDER BY OrderDate, OrderID, iRow', 1),
+('FRPMPO201', 'DT1', 'SELECT * FROM [z@OutputName_PM_tmpOrder] ORDER BY OrderDate, OrderID, iRow', 1),
+('FRPMPR101', 'DT1', 'SELECT * FROM [z@OutputName_PM_tmpRequest] ORDER BY RequestDate, RequestID, iRow', 1),
+('FRPMPR201', 'DT1', 'SELECT * FROM [z@OutputName_PM_tmpRequest] ORDER BY RequestDate, RequestID, iRow', 1),
+('FRPMPR301', 'DT1', 'SELECT * FROM [z@OutputName_PM_tmpRequest] ORDER BY RequestDate, RequestID, iRow', 1),
+('FRPMPC101', 'DT1', 'SELECT * FROM [z@OutputName_PM_tmpCompare] ORDER BY EntryDate, EntryID, RowID', 1),
+('FRPMPC201', 'DT1', 'SELECT * FROM [z@OutputName_PM_tmpCompare] ORDER BY EntryDate, EntryID, RowID', 1),
+('FRPMPC201', 'DT2', 'SELECT * FROM [z@OutputName_PM_tmpCompareQuote] ORDER BY EntryID, ItemID, iVendor', 0),
+('FRPMPI101', 'DT1', 'SELECT * FROM [z@OutputName_PM_tmpReceive] ORDER BY DocumentDate, DocumentID, iRow', 1),
+('FRPMPI201', 'DT1', 'SELECT * FROM [z@OutputName_PM_tmpReceive] ORDER BY DocumentDate, DocumentID, iRow', 1),
+('FRPMPT101', 'DT1', 'SELECT * FROM [z@OutputName_PM_tmpReceive] ORDER BY DocumentDate, DocumentID, iRow', 1),
+('FRPMPT201', 'DT1', 'SELECT * FROM [z@OutputName_PM_tmpReceive] ORDER BY DocumentDate, DocumentID, iRow', 1),
+('FRPMPP01', 'DT1', 'SELECT * FROM [z@OutputName_PM_tmpPriceMatrix] ORDER BY Date1, MatrixID, ItemID, QtyUM', 1);
