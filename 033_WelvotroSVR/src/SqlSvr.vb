@@ -290,6 +290,12 @@ Public Class SqlSvr
                 End Select
                 cmd.Parameters.Add(mp)
             Next
+            ' With no output parameter the call goes as CALL text over the parameters declared above, so the connector doesn't ask
+            ' information_schema for them again, a slow question on a server of many procedures.
+            If declared.TrueForAll(Function(d) d.Value = "IN") Then
+                cmd.CommandType = CommandType.Text
+                cmd.CommandText = "CALL `" & name.Replace("`", "``") & "`(" & String.Join(", ", declared.Select(Function(d) "@" & d.Key)) & ")"
+            End If
         Else
             cmd.CommandType = CommandType.Text
             cmd.CommandText = TSql(SqlText)
