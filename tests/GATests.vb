@@ -410,4 +410,38 @@ Public Class GATests
             Assert.Equal({"642 TGAD1 1000 0", "642 TGAD2 2000 0", "334  0 3000", "334  240 0", si & "  0 240"}, lines)
         End With
     End Sub
+
+    ' A sale on credit of which 600 is collected, a fixed asset bought for 300: by the indirect method, with each cash line's flow line
+    ' worked out from its offset account, the profit less the rise in receivables is the operating flow, the purchase the investing one.
+    <Fact>
+    Public Sub CashFlowIndirect_StartsFromTheProfitAndTakesEachCashLinesFlowFromItsOffset()
+        Post("TGA-C1", "2031-01-10", "'131', 1000, 0, '', '', '1'", "'5111', 0, 1000, '', '', '1'", "'1111', 600, 0, '', '', '2'", "'131', 0, 600, '', '', '2'")
+        Post("TGA-C2", "2031-01-11", "'2111', 300, 0, '', '', '1'", "'1111', 0, 300, '', '', '1'")
+        Dim screen = Session.Open("GA43")
+        Session.Find(Of AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date1 = #1/1/2031#
+        Session.Find(Of AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date2 = #1/31/2031#
+        Session.Find(Of AP_Option2)(screen, "optMethod").Value = 2
+        Session.Find(Of AP_Option2)(screen, "optSource").Value = 2
+        Session.Press(screen, "btnGrid")
+        Dim rows = Cells(Session.Find(Of GridView)(screen, "dgbGrid"), "CodeID", "Amount2")
+        Assert.Equal({"01 1000", "09 -400", "20 600", "21 -300", "50 300", "70 300"}, rows.Where(Function(r) {"01", "09", "20", "21", "50", "70"}.Contains(r.Split(" "c)(0))).ToArray())
+    End Sub
+
+    ' The computed source: an offset no account prefix maps goes to the other operating receipts or payments, a transfer between cash
+    ' accounts to no line; the flows entered on the lines (source 1) stay as entered.
+    <Fact>
+    Public Sub CashFlowSource_SendsUnmappedOffsetsToOtherOperatingLinesAndTransfersNowhere()
+        Post("TGA-C3", "2031-02-10", "'1111', 70, 0, '', '', '1'", "'3388', 0, 70, '', '', '1'", "'1121', 500, 0, '', '', '2'", "'1111', 0, 500, '', '', '2'")
+        Exec("UPDATE GA_tblEntryDetail SET CFID = '31' WHERE MRowID = 'TGA-C3' AND iRow = 0")
+        Dim amounts = Function(source As Integer)
+                          With JS_SVR
+                              .SqlCmdType = CommandType.Text
+                              .SqlText = "CALL GA_rptFReportCF('', '', '2031-02-01', '2031-02-28', 0, 1, " & source & ", 0, 1, 'TGA')"
+                              .SqlParaClear()
+                              Return .ReturnDataTable.Rows.Cast(Of DataRow).Where(Function(r) CDec(r!Amount2) <> 0 AndAlso Not CBool(r!IsGroup)).Select(Function(r) r!CodeID & " " & CDec(r!Amount2).ToString("0")).ToArray()
+                          End With
+                      End Function
+        Assert.Equal({"06 70"}, amounts(2))
+        Assert.Equal({"31 70"}, amounts(1))
+    End Sub
 End Class

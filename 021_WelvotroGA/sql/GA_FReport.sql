@@ -29,10 +29,17 @@ DELIMITER //
 CREATE PROCEDURE GA_spFReport_Calc(IN FormID VARCHAR(10), IN IsPeriod BOOLEAN, IN Date0 DATE, IN Date1 DATE, IN Date2 DATE,
     IN iData TINYINT)
 BEGIN
+    CALL GA_spFReport_CalcBy(FormID, IsPeriod, Date0, Date1, Date2, iData, FALSE);
+END //
+
+-- CFAuto: each cash line's cash-flow line worked out from its offset account (GA_fnFReportCF), not the one entered on it.
+CREATE PROCEDURE GA_spFReport_CalcBy(IN FormID VARCHAR(10), IN IsPeriod BOOLEAN, IN Date0 DATE, IN Date1 DATE, IN Date2 DATE,
+    IN iData TINYINT, IN CFAuto BOOLEAN)
+BEGIN
     DECLARE i INT DEFAULT 0;
     DROP TEMPORARY TABLE IF EXISTS GA_tmpFBal;
     CREATE TEMPORARY TABLE GA_tmpFBal AS
-    SELECT d.AccountID, d.DebtObjID, d.CFID,
+    SELECT d.AccountID, d.DebtObjID, IF(CFAuto AND d.AccountID LIKE '11%', GA_fnFReportCF(d.MRowID, d.OffsetID, d.Debit > d.Credit), d.CFID) AS CFID,
            SUM(IF(e.DocumentDate <= DATE_SUB(Date1, INTERVAL DATEDIFF(Date2, Date0) + 1 DAY), d.Debit - d.Credit, 0)) AS Open1,
            SUM(IF(e.DocumentDate < Date0, d.Debit - d.Credit, 0)) AS Open2,
            SUM(IF(e.DocumentDate <= Date1 AND (NOT IsPeriod OR e.DocumentDate > DATE_SUB(Date1, INTERVAL DATEDIFF(Date2, Date0) + 1 DAY)), d.Debit - d.Credit, 0)) AS Bal1,
@@ -40,7 +47,7 @@ BEGIN
       FROM GA_tblEntry e JOIN GA_tblEntryDetail d ON d.MRowID = e.MRowID AND d.SessionID = ''
      WHERE e.DocumentDate <= Date2 AND (IFNULL(iData, 0) = 0 OR e.iData = iData)
        AND (NOT IsPeriod OR NOT EXISTS (SELECT 1 FROM GA_tblEntryDetail c WHERE c.MRowID = e.MRowID AND c.SessionID = '' AND c.AccountID LIKE '911%'))
-     GROUP BY d.AccountID, d.DebtObjID, d.CFID;
+     GROUP BY d.AccountID, d.DebtObjID, 3;
     DROP TEMPORARY TABLE IF EXISTS GA_tmpFLine;
     CREATE TEMPORARY TABLE GA_tmpFLine AS
     SELECT f.CodeID,
@@ -109,12 +116,13 @@ BEGIN
     CALL GA_spReport_Output(OutputName, 'FReportPL', IsReturn);
 END //
 
--- Cash flows by the direct method from the cash-flow line (CFID) of each cash line: Amount2 for the period Date1..Date2, Amount1 for
--- the period as long just before it.
+-- Cash flows, iMethod 2 by the indirect method (CF20I), else the direct (CF20), from the cash-flow line (CFID) of each cash line:
+-- as entered on it, or (iSource 2) as its offset account gives it; Amount2 for the period Date1..Date2, Amount1 for the period as
+-- long just before it.
 CREATE PROCEDURE GA_rptFReportCF(IN SessionID VARCHAR(20), IN PeriodID VARCHAR(10), IN Date1 DATE, IN Date2 DATE, IN iData TINYINT,
     IN iMethod TINYINT, IN iSource TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    CALL GA_spFReport_Calc('CF20', TRUE, Date1, DATE_SUB(Date1, INTERVAL 1 DAY), Date2, iData);
+    CALL GA_spFReport_CalcBy(IF(iMethod = 2, 'CF20I', 'CF20'), TRUE, Date1, DATE_SUB(Date1, INTERVAL 1 DAY), Date2, iData, iSource = 2);
     SET @GA_sql = CONCAT('CREATE OR REPLACE TABLE `z', REPLACE(CONCAT(IFNULL(OutputName, ''), '_GA_tmpFReportCF'), '`', '``'),
         '` AS SELECT o.* FROM GA_tmpOut o');
     PREPARE GA_stmt FROM @GA_sql; EXECUTE GA_stmt; DEALLOCATE PREPARE GA_stmt;

@@ -37,4 +37,36 @@ BEGIN
       FROM GA_tblFReportCF f ORDER BY f.iRow, f.CFID;
 END //
 
+-- The cash-flow line of a cash line (IsIn: cash received) of the entry MRowID, from the account of its largest offset line (the lines of
+-- OffsetID that aren't cash), by the longest prefix in GA_tblFReportCFAcct; an offset no prefix fits gives the other operating
+-- receipts (06) or payments (07), a cash-to-cash transfer none.
+CREATE FUNCTION GA_fnFReportCF(MRowID VARCHAR(20), OffsetID VARCHAR(10), IsIn BOOLEAN) RETURNS VARCHAR(5)
+READS SQL DATA
+BEGIN
+    DECLARE vAcct VARCHAR(50);
+    DECLARE vCF VARCHAR(5);
+    SET vAcct = (SELECT o.AccountID FROM GA_tblEntryDetail o
+                  WHERE o.MRowID = MRowID AND o.SessionID = '' AND o.OffsetID = OffsetID AND o.AccountID NOT LIKE '11%'
+                  ORDER BY o.Debit + o.Credit DESC, o.iRow LIMIT 1);
+    IF vAcct IS NULL THEN RETURN ''; END IF;
+    SET vCF = (SELECT m.CFID FROM GA_tblFReportCFAcct m
+                WHERE vAcct LIKE CONCAT(m.AccountID, '%') AND m.IsIn = IsIn ORDER BY LENGTH(m.AccountID) DESC LIMIT 1);
+    RETURN IFNULL(vCF, IF(IsIn, '06', '07'));
+END //
+
 DELIMITER ;
+
+-- The cash-flow line that cash received (IsIn) or paid against an account (by its prefix) goes to, for GA43's computed source.
+CREATE TABLE GA_tblFReportCFAcct (
+    AccountID VARCHAR(50) NOT NULL,
+    IsIn      BOOLEAN     NOT NULL,
+    CFID      VARCHAR(5)  NOT NULL,
+    PRIMARY KEY (AccountID, IsIn)
+);
+
+INSERT INTO GA_tblFReportCFAcct (AccountID, IsIn, CFID) VALUES
+('511', 1, '01'), ('131', 1, '01'), ('3331', 1, '01'), ('331', 0, '02'), ('15', 0, '02'), ('133', 0, '02'), ('334', 0, '03'),
+('635', 0, '04'), ('335', 0, '04'), ('3334', 0, '05'), ('211', 0, '21'), ('213', 0, '21'), ('217', 0, '21'), ('241', 0, '21'),
+('711', 1, '22'), ('128', 0, '23'), ('128', 1, '24'), ('221', 0, '25'), ('222', 0, '25'), ('228', 0, '25'), ('221', 1, '26'),
+('222', 1, '26'), ('228', 1, '26'), ('515', 1, '27'), ('411', 1, '31'), ('411', 0, '32'), ('341', 1, '33'), ('341', 0, '34'),
+('3412', 0, '35'), ('421', 0, '36');

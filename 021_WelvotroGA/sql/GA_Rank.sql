@@ -41,13 +41,14 @@ END //
 -- The vouchers whose invoice number (on a line or in the voucher's invoice data) holds InvNo.
 CREATE PROCEDURE GA_spInvSearch(IN InvNo VARCHAR(250))
 BEGIN
-    SELECT e.MRowID, e.TransID, e.DocumentID, e.DocumentDate, e.Memo1, e.ObjectID, i.InvSeri, i.InvNo, i.InvDate, i.InvName, i.InvCode
+    SELECT e.MRowID, e.TransID, e.DocumentID, e.DocumentDate, e.Memo1, e.ObjectID, IFNULL(o.ObjectName1, '') AS ObjectName1, e.BranchID,
+           i.InvSeri, i.InvNo, i.InvDate, i.InvName, i.InvCode
       FROM (SELECT d.MRowID, d.InvSeri, d.InvNo, d.InvDate, d.InvName, d.InvCode FROM GA_tblEntryDetail d
              WHERE d.SessionID = '' AND d.InvNo <> '' AND d.InvNo LIKE CONCAT('%', IFNULL(InvNo, ''), '%')
             UNION
             SELECT v.MRowID, v.InvSeri, v.InvNo, v.InvDate, v.InvName, v.InvCode FROM GA_tblEntryDev v
              WHERE v.SessionID = '' AND v.InvNo <> '' AND v.InvNo LIKE CONCAT('%', IFNULL(InvNo, ''), '%')) i
-      JOIN GA_tblEntry e ON e.MRowID = i.MRowID
+      JOIN GA_tblEntry e ON e.MRowID = i.MRowID LEFT JOIN CL_tblObjectList o ON o.ObjectID = e.ObjectID
      ORDER BY e.DocumentDate, e.DocumentID;
 END //
 

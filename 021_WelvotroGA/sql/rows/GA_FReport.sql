@@ -76,6 +76,44 @@ INSERT INTO GA_tblFReportItem (FormID, CodeID, Kind, Ref, Sign) VALUES
 ('CF20', '40', 'F', '32', 1), ('CF20', '40', 'F', '33', 1), ('CF20', '40', 'F', '34', 1), ('CF20', '40', 'F', '35', 1), ('CF20', '40', 'F', '36', 1),
 ('CF20', '50', 'F', '20', 1), ('CF20', '50', 'F', '30', 1), ('CF20', '50', 'F', '40', 1), ('CF20', '60', 'O', '111', 1), ('CF20', '60', 'O', '112', 1),
 ('CF20', '60', 'O', '113', 1), ('CF20', '70', 'F', '50', 1), ('CF20', '70', 'F', '60', 1);
+-- The cash flows by the indirect method (CF20I, GA43's method 2): the operating flows from the profit before tax (the terms of PL20's
+-- line 50) with its non-cash items and the changes in working capital (net credit movements, the income tax payable 3334 left out),
+-- then the interest, tax and other operating cash (01-07's lines 14-17) and the investing and financing lines as CF20's.
+INSERT INTO GA_tblFReport (FormID, CodeID, Content1, Content2, IsGroup, iRow) VALUES
+('CF20I', '01', N'1. Lợi nhuận trước thuế', 'Profit before tax', 0, 10),
+('CF20I', '02', N'- Khấu hao TSCĐ và BĐSĐT', 'Depreciation', 0, 20),
+('CF20I', '03', N'- Các khoản dự phòng', 'Provisions', 0, 30),
+('CF20I', '04', N'- Lãi, lỗ chênh lệch tỷ giá hối đoái do đánh giá lại các khoản mục tiền tệ có gốc ngoại tệ', 'Exchange differences', 0, 40),
+('CF20I', '05', N'- Lãi, lỗ từ hoạt động đầu tư', 'Gains from investing activities', 0, 50),
+('CF20I', '06', N'- Chi phí lãi vay', 'Interest expense', 0, 60),
+('CF20I', '08', N'3. Lợi nhuận từ hoạt động kinh doanh trước thay đổi vốn lưu động', 'Operating profit before changes in working capital', 1, 80),
+('CF20I', '09', N'- Tăng, giảm các khoản phải thu', 'Change in receivables', 0, 90),
+('CF20I', '10', N'- Tăng, giảm hàng tồn kho', 'Change in inventories', 0, 100),
+('CF20I', '11', N'- Tăng, giảm các khoản phải trả (không kể lãi vay phải trả, thuế TNDN phải nộp)', 'Change in payables', 0, 110),
+('CF20I', '12', N'- Tăng, giảm chi phí trả trước', 'Change in prepaid expenses', 0, 120),
+('CF20I', '13', N'- Tăng, giảm chứng khoán kinh doanh', 'Change in trading securities', 0, 130),
+('CF20I', '14', N'- Tiền lãi vay đã trả', 'Interest paid', 0, 140),
+('CF20I', '15', N'- Thuế thu nhập doanh nghiệp đã nộp', 'Income tax paid', 0, 150),
+('CF20I', '16', N'- Tiền thu khác từ hoạt động kinh doanh', 'Other operating receipts', 0, 160),
+('CF20I', '17', N'- Tiền chi khác cho hoạt động kinh doanh', 'Other operating payments', 0, 170);
+INSERT INTO GA_tblFReport (FormID, CodeID, Content1, Content2, IsGroup, iRow)
+SELECT 'CF20I', f.CodeID, f.Content1, f.Content2, f.IsGroup, IF(f.CodeID = '20', 179, f.iRow) FROM GA_tblFReport f WHERE f.FormID = 'CF20' AND f.CodeID >= '20';
+INSERT INTO GA_tblFReportItem (FormID, CodeID, Kind, Ref, Sign)
+SELECT 'CF20I', t.CodeID, t.Kind, t.Ref, t.Sign FROM GA_tblFReportItem t WHERE t.FormID = 'CF20' AND t.CodeID > '20';
+INSERT INTO GA_tblFReportItem (FormID, CodeID, Kind, Ref, Sign) VALUES
+('CF20I', '01', 'M', '511', 1), ('CF20I', '01', 'P', '521', -1), ('CF20I', '01', 'P', '632', -1), ('CF20I', '01', 'M', '515', 1),
+('CF20I', '01', 'P', '635', -1), ('CF20I', '01', 'P', '641', -1), ('CF20I', '01', 'P', '642', -1), ('CF20I', '01', 'M', '711', 1),
+('CF20I', '01', 'P', '811', -1), ('CF20I', '02', 'M', '214', 1), ('CF20I', '03', 'M', '229', 1), ('CF20I', '03', 'M', '352', 1),
+('CF20I', '04', 'P', '413', 1), ('CF20I', '05', 'P', '515', 1), ('CF20I', '06', 'P', '635', 1), ('CF20I', '08', 'F', '01', 1),
+('CF20I', '08', 'F', '02', 1), ('CF20I', '08', 'F', '03', 1), ('CF20I', '08', 'F', '04', 1), ('CF20I', '08', 'F', '05', 1),
+('CF20I', '08', 'F', '06', 1), ('CF20I', '09', 'M', '131', 1), ('CF20I', '09', 'M', '133', 1), ('CF20I', '09', 'M', '136', 1),
+('CF20I', '09', 'M', '138', 1), ('CF20I', '09', 'M', '141', 1), ('CF20I', '10', 'M', '15', 1), ('CF20I', '11', 'M', '331', 1),
+('CF20I', '11', 'M', '333', 1), ('CF20I', '11', 'M', '3334', -1), ('CF20I', '11', 'M', '334', 1), ('CF20I', '11', 'M', '335', 1),
+('CF20I', '11', 'M', '336', 1), ('CF20I', '11', 'M', '338', 1), ('CF20I', '12', 'M', '242', 1), ('CF20I', '13', 'M', '121', 1),
+('CF20I', '14', 'X', '04', 1), ('CF20I', '15', 'X', '05', 1), ('CF20I', '16', 'X', '06', 1), ('CF20I', '17', 'X', '07', 1),
+('CF20I', '20', 'F', '08', 1), ('CF20I', '20', 'F', '09', 1), ('CF20I', '20', 'F', '10', 1), ('CF20I', '20', 'F', '11', 1),
+('CF20I', '20', 'F', '12', 1), ('CF20I', '20', 'F', '13', 1), ('CF20I', '20', 'F', '14', 1), ('CF20I', '20', 'F', '15', 1),
+('CF20I', '20', 'F', '16', 1), ('CF20I', '20', 'F', '17', 1);
 -- Their banded layouts: the line in the fixed band, its two amounts beside it.
 INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly, IsCount, IsFilterRow, IsGroupPanel, IsShowFooter) VALUES ('GA41', N'Cân đối kế toán', 1, 0, 0, 0, 0);
 INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex, IsSum, IsFixed, IsVisible) VALUES
