@@ -288,6 +288,16 @@ Public Class GATests
              String.Join(", ", lines.Select(Function(l, i) "('" & mRowID & i & "', '" & mRowID & "', " & i & ", " & l & ")")))
     End Sub
 
+    ' The rows that a report's procedure returns (its call up to the output name), in the fields asked, as Cells gives a grid's.
+    Private Shared Function Called(proc As String, ParamArray fields As String()) As String()
+        With JS_SVR
+            .SqlCmdType = CommandType.Text
+            .SqlText = "CALL " & proc & "'" & JS_OutputName & "')"
+            .SqlParaClear()
+            Return .ReturnDataTable.Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", fields.Select(Function(f) If(TypeOf r(f) Is Decimal, CDec(r(f)).ToString("0.##"), CStr(If(IsDBNull(r(f)), "", r(f))))))).ToArray()
+        End With
+    End Function
+
     Private Shared Function Cells(grid As GridView, ParamArray fields As String()) As String()
         Return Enumerable.Range(0, grid.RowCount).Select(Function(r) String.Join(" ", fields.Select(Function(f)
                                                                                                      Dim v = grid.GetRowCellValue(r, f)
@@ -299,11 +309,7 @@ Public Class GATests
     <Fact>
     Public Sub BalanceSheetAnalysis_ListsEachPeriodWithTheChangeFromThePeriodBefore()
         Post("TGA-A1", "2030-06-05", "'1111', 700, 0, '', '', '1'", "'4111', 0, 700, '', '', '1'")
-        Dim screen = Session.Open("GA97")
-        Session.Find(Of AP_PeriodList)(screen, "AP_PeriodList1").PeriodID1 = "2030/05"
-        Session.Find(Of AP_PeriodList)(screen, "AP_PeriodList1").PeriodID2 = "2030/06"
-        Session.Press(screen, "btnGrid")
-        Dim rows = Cells(Session.Find(Of GridView)(screen, "dgvGrid"), "PeriodID", "CodeID", "Amount", "AmountPrev", "Diff")
+        Dim rows = Called("GA_rptFReportBSA('', '2030/05', '2030/06', 0, 1, 1, 0, 1, ", "PeriodID", "CodeID", "Amount", "AmountPrev", "Diff")
         For Each code In {"110", "270", "410", "440"}
             Dim prev = rows.Single(Function(r) r.StartsWith("2030/05 " & code & " ")).Split(" "c)
             Dim cur = rows.Single(Function(r) r.StartsWith("2030/06 " & code & " ")).Split(" "c)
@@ -315,12 +321,7 @@ Public Class GATests
     <Fact>
     Public Sub Ratios_DivideTheStatementLinesAndCompareTheTwoPeriodsAlone()
         Post("TGA-R1", "2030-09-06", "'131', 1000, 0, '', '', '1'", "'5111', 0, 1000, '', '', '1'", "'632', 600, 0, '', '', '2'", "'1561', 0, 600, '', '', '2'")
-        Dim screen = Session.Open("GA95")
-        Session.Find(Of AP_PeriodList)(screen, "AP_PeriodList1").PeriodID1 = "2030/07"
-        Session.Find(Of AP_PeriodList)(screen, "AP_PeriodList1").PeriodID2 = "2030/09"
-        Session.Find(Of AP_Option2)(screen, "optPeriod").Value = 2
-        Session.Press(screen, "btnGrid")
-        Dim rows = Cells(Session.Find(Of GridView)(screen, "dgvGrid"), "CodeID", "PeriodID", "Amount")
+        Dim rows = Called("GA_rptFReportIX1('', '2030/07', '2030/09', 0, 2, 1, 0, 1, ", "CodeID", "PeriodID", "Amount")
         Assert.Equal({"R06 2030/07 ", "R06 2030/09 0.4"}, rows.Where(Function(r) r.StartsWith("R06 ")).ToArray())
     End Sub
 
@@ -330,12 +331,7 @@ Public Class GATests
         Post("TGA-P1", "2030-10-07", "'131', 900, 0, '', 'TGAP1', '1'", "'5111', 0, 900, '', 'TGAP1', '1'", "'6421', 250, 0, '', 'TGAP1', '2'",
              "'1111', 0, 250, '', 'TGAP1', '2'", "'6421', 99, 0, '', 'TGAP2', '3'", "'1111', 0, 99, '', 'TGAP2', '3'")
         Post("TGA-P2", "2030-10-31", "'5111', 900, 0, '', 'TGAP1', '1'", "'911', 0, 900, '', 'TGAP1', '1'")
-        Dim screen = Session.Open("GA91")
-        Session.Find(Of AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date1 = #10/1/2030#
-        Session.Find(Of AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date2 = #10/31/2030#
-        Session.Find(Of AP_PrintListed)(screen, "AP_ProjListed").Text = "TGAP1"
-        Session.Press(screen, "btnGrid")
-        Assert.Equal({"5111 900 0 900", "6421 0 250 -250"}, Cells(Session.Find(Of GridView)(screen, "dgvView"), "AccountID", "Revenue", "Cost", "Profit"))
+        Assert.Equal({"5111 900 0 900", "6421 0 250 -250"}, Called("GA_rptProjPL('', '2030-10-01', '2030-10-31', 'TGAP1', '', 0, 0, 1, ", "AccountID", "Revenue", "Cost", "Profit"))
     End Sub
 
     ' A receivable account goes object by object: a debit balance to receivables (130), a credit one, an advance, to current
@@ -409,5 +405,39 @@ Public Class GATests
             Dim lines = .ReturnDataTable.Rows.Cast(Of DataRow).Select(Function(r) r!AccountID & " " & r!DebtObjID & " " & CDec(r!Debit).ToString("0") & " " & CDec(r!Credit).ToString("0")).ToArray()
             Assert.Equal({"642 TGAD1 1000 0", "642 TGAD2 2000 0", "334  0 3000", "334  240 0", si & "  0 240"}, lines)
         End With
+    End Sub
+
+    ' A sale on credit of which 600 is collected, a fixed asset bought for 300: by the indirect method, with each cash line's flow line
+    ' worked out from its offset account, the profit less the rise in receivables is the operating flow, the purchase the investing one.
+    <Fact>
+    Public Sub CashFlowIndirect_StartsFromTheProfitAndTakesEachCashLinesFlowFromItsOffset()
+        Post("TGA-C1", "2031-01-10", "'131', 1000, 0, '', '', '1'", "'5111', 0, 1000, '', '', '1'", "'1111', 600, 0, '', '', '2'", "'131', 0, 600, '', '', '2'")
+        Post("TGA-C2", "2031-01-11", "'2111', 300, 0, '', '', '1'", "'1111', 0, 300, '', '', '1'")
+        Dim screen = Session.Open("GA43")
+        Session.Find(Of AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date1 = #1/1/2031#
+        Session.Find(Of AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date2 = #1/31/2031#
+        Session.Find(Of AP_Option2)(screen, "optMethod").Value = 2
+        Session.Find(Of AP_Option2)(screen, "optSource").Value = 2
+        Session.Press(screen, "btnGrid")
+        Dim rows = Cells(Session.Find(Of GridView)(screen, "dgbGrid"), "CodeID", "Amount2")
+        Assert.Equal({"01 1000", "09 -400", "20 600", "21 -300", "50 300"}, rows.Where(Function(r) {"01", "09", "20", "21", "50"}.Contains(r.Split(" "c)(0))).ToArray())
+    End Sub
+
+    ' The computed source: an offset no account prefix maps goes to the other operating receipts or payments, a transfer between cash
+    ' accounts to no line; the flows entered on the lines (source 1) stay as entered.
+    <Fact>
+    Public Sub CashFlowSource_SendsUnmappedOffsetsToOtherOperatingLinesAndTransfersNowhere()
+        Post("TGA-C3", "2031-02-10", "'1111', 70, 0, '', '', '1'", "'3388', 0, 70, '', '', '1'", "'1121', 500, 0, '', '', '2'", "'1111', 0, 500, '', '', '2'")
+        Exec("UPDATE GA_tblEntryDetail SET CFID = '31' WHERE MRowID = 'TGA-C3' AND iRow = 0")
+        Dim amounts = Function(source As Integer)
+                          With JS_SVR
+                              .SqlCmdType = CommandType.Text
+                              .SqlText = "CALL GA_rptFReportCF('', '', '2031-02-01', '2031-02-28', 0, 1, " & source & ", 0, 1, 'TGA')"
+                              .SqlParaClear()
+                              Return .ReturnDataTable.Rows.Cast(Of DataRow).Where(Function(r) CDec(r!Amount2) <> 0 AndAlso Not CBool(r!IsGroup)).Select(Function(r) r!CodeID & " " & CDec(r!Amount2).ToString("0")).ToArray()
+                          End With
+                      End Function
+        Assert.Equal({"06 70"}, amounts(2))
+        Assert.Equal({"31 70"}, amounts(1))
     End Sub
 End Class
