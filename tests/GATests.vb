@@ -288,16 +288,6 @@ Public Class GATests
              String.Join(", ", lines.Select(Function(l, i) "('" & mRowID & i & "', '" & mRowID & "', " & i & ", " & l & ")")))
     End Sub
 
-    ' The rows that a report's procedure returns (its call up to the output name), in the fields asked, as Cells gives a grid's.
-    Private Shared Function Called(proc As String, ParamArray fields As String()) As String()
-        With JS_SVR
-            .SqlCmdType = CommandType.Text
-            .SqlText = "CALL " & proc & "'" & JS_OutputName & "')"
-            .SqlParaClear()
-            Return .ReturnDataTable.Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", fields.Select(Function(f) If(TypeOf r(f) Is Decimal, CDec(r(f)).ToString("0.##"), CStr(If(IsDBNull(r(f)), "", r(f))))))).ToArray()
-        End With
-    End Function
-
     Private Shared Function Cells(grid As GridView, ParamArray fields As String()) As String()
         Return Enumerable.Range(0, grid.RowCount).Select(Function(r) String.Join(" ", fields.Select(Function(f)
                                                                                                      Dim v = grid.GetRowCellValue(r, f)
@@ -309,7 +299,11 @@ Public Class GATests
     <Fact>
     Public Sub BalanceSheetAnalysis_ListsEachPeriodWithTheChangeFromThePeriodBefore()
         Post("TGA-A1", "2030-06-05", "'1111', 700, 0, '', '', '1'", "'4111', 0, 700, '', '', '1'")
-        Dim rows = Called("GA_rptFReportBSA('', '2030/05', '2030/06', 0, 1, 1, 0, 1, ", "PeriodID", "CodeID", "Amount", "AmountPrev", "Diff")
+        Dim screen = Session.Open("GA97")
+        Session.Find(Of AP_PeriodList)(screen, "AP_PeriodList1").PeriodID1 = "2030/05"
+        Session.Find(Of AP_PeriodList)(screen, "AP_PeriodList1").PeriodID2 = "2030/06"
+        Session.Press(screen, "btnGrid")
+        Dim rows = Cells(Session.Find(Of GridView)(screen, "dgvGrid"), "PeriodID", "CodeID", "Amount", "AmountPrev", "Diff")
         For Each code In {"110", "270", "410", "440"}
             Dim prev = rows.Single(Function(r) r.StartsWith("2030/05 " & code & " ")).Split(" "c)
             Dim cur = rows.Single(Function(r) r.StartsWith("2030/06 " & code & " ")).Split(" "c)
@@ -321,7 +315,12 @@ Public Class GATests
     <Fact>
     Public Sub Ratios_DivideTheStatementLinesAndCompareTheTwoPeriodsAlone()
         Post("TGA-R1", "2030-09-06", "'131', 1000, 0, '', '', '1'", "'5111', 0, 1000, '', '', '1'", "'632', 600, 0, '', '', '2'", "'1561', 0, 600, '', '', '2'")
-        Dim rows = Called("GA_rptFReportIX1('', '2030/07', '2030/09', 0, 2, 1, 0, 1, ", "CodeID", "PeriodID", "Amount")
+        Dim screen = Session.Open("GA95")
+        Session.Find(Of AP_PeriodList)(screen, "AP_PeriodList1").PeriodID1 = "2030/07"
+        Session.Find(Of AP_PeriodList)(screen, "AP_PeriodList1").PeriodID2 = "2030/09"
+        Session.Find(Of AP_Option2)(screen, "optPeriod").Value = 2
+        Session.Press(screen, "btnGrid")
+        Dim rows = Cells(Session.Find(Of GridView)(screen, "dgvGrid"), "CodeID", "PeriodID", "Amount")
         Assert.Equal({"R06 2030/07 ", "R06 2030/09 0.4"}, rows.Where(Function(r) r.StartsWith("R06 ")).ToArray())
     End Sub
 
@@ -331,7 +330,12 @@ Public Class GATests
         Post("TGA-P1", "2030-10-07", "'131', 900, 0, '', 'TGAP1', '1'", "'5111', 0, 900, '', 'TGAP1', '1'", "'6421', 250, 0, '', 'TGAP1', '2'",
              "'1111', 0, 250, '', 'TGAP1', '2'", "'6421', 99, 0, '', 'TGAP2', '3'", "'1111', 0, 99, '', 'TGAP2', '3'")
         Post("TGA-P2", "2030-10-31", "'5111', 900, 0, '', 'TGAP1', '1'", "'911', 0, 900, '', 'TGAP1', '1'")
-        Assert.Equal({"5111 900 0 900", "6421 0 250 -250"}, Called("GA_rptProjPL('', '2030-10-01', '2030-10-31', 'TGAP1', '', 0, 0, 1, ", "AccountID", "Revenue", "Cost", "Profit"))
+        Dim screen = Session.Open("GA91")
+        Session.Find(Of AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date1 = #10/1/2030#
+        Session.Find(Of AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date2 = #10/31/2030#
+        Session.Find(Of AP_PrintListed)(screen, "AP_ProjListed").Text = "TGAP1"
+        Session.Press(screen, "btnGrid")
+        Assert.Equal({"5111 900 0 900", "6421 0 250 -250"}, Cells(Session.Find(Of GridView)(screen, "dgvView"), "AccountID", "Revenue", "Cost", "Profit"))
     End Sub
 
     ' A receivable account goes object by object: a debit balance to receivables (130), a credit one, an advance, to current
@@ -420,7 +424,7 @@ Public Class GATests
         Session.Find(Of AP_Option2)(screen, "optSource").Value = 2
         Session.Press(screen, "btnGrid")
         Dim rows = Cells(Session.Find(Of GridView)(screen, "dgbGrid"), "CodeID", "Amount2")
-        Assert.Equal({"01 1000", "09 -400", "20 600", "21 -300", "50 300"}, rows.Where(Function(r) {"01", "09", "20", "21", "50"}.Contains(r.Split(" "c)(0))).ToArray())
+        Assert.Equal({"01 1000", "09 -400", "20 600", "21 -300", "50 300", "70 300"}, rows.Where(Function(r) {"01", "09", "20", "21", "50", "70"}.Contains(r.Split(" "c)(0))).ToArray())
     End Sub
 
     ' The computed source: an offset no account prefix maps goes to the other operating receipts or payments, a transfer between cash
