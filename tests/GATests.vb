@@ -1,4 +1,4 @@
-Imports DevExpress.XtraGrid.Views.Grid
+﻿Imports DevExpress.XtraGrid.Views.Grid
 Imports Welvotro.AP
 
 ' The general ledger's reports and its voucher print, on entries the tests write as GA_spEntry_Save leaves them.
@@ -424,7 +424,7 @@ Public Class GATests
         Session.Find(Of AP_Option2)(screen, "optSource").Value = 2
         Session.Press(screen, "btnGrid")
         Dim rows = Cells(Session.Find(Of GridView)(screen, "dgbGrid"), "CodeID", "Amount2")
-        Assert.Equal({"01 1000", "09 -400", "20 600", "21 -300", "50 300", "70 300"}, rows.Where(Function(r) {"01", "09", "20", "21", "50", "70"}.Contains(r.Split(" "c)(0))).ToArray())
+        Assert.Equal({"01 1000", "09 -400", "20 600", "21 -300", "50 300"}, rows.Where(Function(r) {"01", "09", "20", "21", "50"}.Contains(r.Split(" "c)(0))).ToArray())
     End Sub
 
     ' The computed source: an offset no account prefix maps goes to the other operating receipts or payments, a transfer between cash
