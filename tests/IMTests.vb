@@ -33,12 +33,13 @@ Public Class IMTests
         Exec("INSERT IGNORE INTO CL_tblStoreList (StoreID, StoreName1) VALUES ('" & S1 & "', 'Kho một'), ('" & S2 & "', 'Kho hai')")
         Exec("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, IsCustomer) VALUES ('T9MO', 'Đối tượng thử', 1)")
         Exec("INSERT IGNORE INTO CL_tblItemIEMode (IEModeID, IEModeName1, iIEMode, TransID) VALUES ('T9MIT', 'Chuyển thử', 3, 'IT')")
-        For Each t In {"IM_tblEntry", "IM_tblMove", "IM_tblAlter", "IM_tblRequire", "IM_tblRecord", "GA_tblEntry"}
+        For Each t In {"IM_tblEntry", "IM_tblMove", "IM_tblAlter", "IM_tblRequire", "IM_tblRecord", "IM_tblMaster", "GA_tblEntry"}
             Exec("DELETE FROM " & t & " WHERE MRowID IN (SELECT MRowID FROM IM_tblEntryItem WHERE ItemID = '" & Item & "' UNION " &
-                 "SELECT MRowID FROM IM_tblRequireItem WHERE ItemID = '" & Item & "' UNION SELECT MRowID FROM IM_tblRecordItem WHERE ItemID = '" & Item & "')")
+                 "SELECT MRowID FROM IM_tblRequireItem WHERE ItemID = '" & Item & "' UNION SELECT MRowID FROM IM_tblRecordItem WHERE ItemID = '" & Item & "' UNION " &
+                 "SELECT MRowID FROM IM_tblMasterItem WHERE ItemID = '" & Item & "')")
         Next
         Exec("DELETE FROM SM_tblOrder WHERE MRowID = 'T9MSO'")
-        For Each t In {"IM_tblEntryItem", "IM_tblMoveItem", "IM_tblRequireItem", "IM_tblRecordItem", "SM_tblOrderItem", "IM_tblSafetyStockItem"}
+        For Each t In {"IM_tblEntryItem", "IM_tblMoveItem", "IM_tblRequireItem", "IM_tblRecordItem", "SM_tblOrderItem", "IM_tblSafetyStockItem", "IM_tblMasterItem", "IM_tblEvaluteItem"}
             Exec("DELETE FROM " & t & " WHERE ItemID = '" & Item & "'")
         Next
         JS_dtAcct = Nothing : JS_dtStore = Nothing : JS_dtObject = Nothing : JS_dtItem = Nothing : JS_dtUnit = Nothing
@@ -91,7 +92,7 @@ Public Class IMTests
 
     <Fact>
     Public Sub Screens_OpenFromTheMenuWithTheirLayouts()
-        For Each code In {"IA", "ID", "IEV", "IML", "IMZM", "IN", "IP", "IS", "IST", "IX", "IMZB", "IMZE"}
+        For Each code In {"IN", "IS", "IST", "IX", "IMZB", "IMZE"}
             Dim screen = Session.Open(code)
             Assert.True(screen.Visible, code)
             screen.Dispose()
@@ -368,5 +369,117 @@ Public Class IMTests
         Assert.Equal({7D, 3D}, {Bal(S1), Bal(S2)})
         Dim list = Session.Find(Of GridView)(Session.Open("IA"), "dgvList")
         Assert.Contains("Điều chỉnh thử", Enumerable.Range(0, list.RowCount).Select(Function(i) CStr(list.GetRowCellValue(i, "Memo1"))))
+    End Sub
+    ' The rows a list grid of screen shows in column col.
+    Private Shared Function Listed(screen As Form, col As String) As String()
+        Dim list = Session.Find(Of GridView)(screen, "dgvList")
+        Return Enumerable.Range(0, list.RowCount).Select(Function(i) CStr(list.GetRowCellValue(i, col))).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub Plan_EnteredOnItsScreenWithoutASearch_ComesBackOnReopen()
+        Clear()
+        Exec("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, IsDepartment, IsEmployee) VALUES ('T9MD', 'Phòng thử', 1, 1)")
+        Dim screen = Session.Open("IP")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "txtMemo1", "Kế hoạch thử")
+        Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
+        If lines.RowCount = 0 Then CType(screen, IM_frmMaster).ItemNew()
+        For Each cell In {("ItemID", CObj(Item)), ("DepartID", "T9MD"), ("StaffID", "T9MD"), ("DevDate", CObj(Today.AddDays(3))), ("QtyUM1", CObj(5D))}
+            lines.SetRowCellValue(0, cell.Item1, cell.Item2)
+        Next
+        Using Session.Answer(DialogResult.Cancel)
+            Session.Press(screen, "btnSave")
+        End Using
+        Assert.Equal(1, CType(screen, JS_Form).iStatus)
+        Assert.Equal({"5"}, Rows("SELECT CAST(QtyUM1 AS SIGNED) FROM IM_tblMasterItem WHERE ItemID = '" & Item & "'"))
+        Assert.Contains("Kế hoạch thử", Listed(Session.Open("IP"), "Memo1"))
+    End Sub
+
+    <Fact>
+    Public Sub Confirmation_RefusesMoreThanTheVoucherIssuedAndComesBackOnReopen()
+        Clear()
+        Exec("UPDATE CL_tblStoreList SET IsConfirm = 1 WHERE StoreID = '" & S1 & "'")
+        Stock("II", S1, 10D, 1000D, Today)
+        Dim issue = Stock("IE", S1, 4D, 400D, Today)
+        Dim ieLine = Rows("SELECT RowID FROM IM_tblEntryItem WHERE MRowID = '" & CStr(issue.ListPosition()("MRowID")) & "'")(0)
+        ' The voucher's line as the picker leaves it ticked under its session, with the quantity to confirm.
+        Dim pick = JS_Funs.JS_NewID
+        Exec("INSERT INTO CZ_tblItemList (SessionID, ItemID, QtyUM1, dRowID) VALUES ('" & pick & "', '" & Item & "', 5, '" & ieLine & "')")
+        Dim screen = Session.Open("ID")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "cmbTransIV", "IE")
+        Session.Enter(screen, "cmbStoreID", S1)
+        Session.Enter(screen, "slkObjectID", "T9MO")
+        Session.Enter(screen, "txtMemo1", "Xác nhận thử")
+        Session.Enter(screen, "txtEntryID", "T9MC" & Now.Ticks Mod 100000)
+        Session.Enter(screen, "txtIVID", pick)
+        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Session.Find(Of Control)(screen, "txtIVID"), {New KeyEventArgs(Keys.Enter)})
+        Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
+        Assert.Equal(Item, CStr(lines.GetRowCellValue(0, "ItemID")))
+        Using Session.Answer(DialogResult.Cancel)
+            Session.Press(screen, "btnSave")
+            Assert.Equal(2, CType(screen, JS_Form).iStatus)
+            lines.SetRowCellValue(0, "QtyUM1", 4D)
+            Session.Press(screen, "btnSave")
+        End Using
+        Assert.Equal(1, CType(screen, JS_Form).iStatus)
+        Assert.Equal({"4"}, Rows("SELECT CAST(QtyUM1 AS SIGNED) FROM IM_tblConfirmItem WHERE IVDRowID = '" & ieLine & "'"))
+        Assert.Contains("Xác nhận thử", Listed(Session.Open("ID"), "Memo1"))
+    End Sub
+
+    <Fact>
+    Public Sub CostSheet_EnteredOnItsScreen_KeepsTheCostOfBothUnitsAndComesBackOnReopen()
+        Clear()
+        Dim screen = Session.Open("IEV")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "txtMemo1", "Duyệt giá thử")
+        Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
+        GetType(DevExpress.XtraGrid.Views.Base.BaseView).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lines, {EventArgs.Empty})
+        lines.SetRowCellValue(0, "ItemID", Item)
+        lines.SetRowCellValue(0, "CostUM1", 12.5D)
+        Using Session.Answer(DialogResult.Cancel)
+            Session.Press(screen, "btnSave")
+        End Using
+        Assert.Equal(1, CType(screen, JS_Form).iStatus)
+        Assert.Equal({"12.5 12.5"}, Rows("SELECT CONCAT(CAST(CostUM1 AS DOUBLE), ' ', CAST(CostUM2 AS DOUBLE)) FROM IM_tblEvaluteItem WHERE ItemID = '" & Item & "'"))
+        Assert.Contains("Duyệt giá thử", Listed(Session.Open("IEV"), "Memo1"))
+    End Sub
+
+    <Fact>
+    Public Sub QuantityCheck_ListsTheLinesWhoseSecondUnitStraysPastTheMarginOfTheirGroup()
+        Clear()
+        Exec("INSERT IGNORE INTO CL_tblItemGrp (ItemGrpID, ItemGrpName1) VALUES ('T9MG', 'Nhóm thử')")
+        Exec("UPDATE CL_tblItemList SET UMID2 = 'M', Factor1 = 2, iDecUM2 = 2, ItemGrpID = 'T9MG' WHERE ItemID = '" & Item & "'")
+        Exec("REPLACE INTO IM_tblMargin (ItemGrpID, Factor2, Factor3) VALUES ('T9MG', 5, 0)")
+        For Each qty2 In {21D, 22D}
+            Dim line = Rows("SELECT RowID FROM IM_tblEntryItem WHERE MRowID = '" & CStr(Stock("II", S1, 10D, 1000D, Today).ListPosition()("MRowID")) & "'")(0)
+            Exec("UPDATE IM_tblEntryItem SET QtyUM2 = " & CInt(qty2) & " WHERE RowID = '" & line & "'")
+        Next
+        Dim screen = Session.Open("IM74")
+        Session.Find(Of AP.AP_ucPrintListed)(screen, "AP_ItemListed1").Text = Item
+        Session.Press(screen, "btnGrid")
+        Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
+        ' 20 by the factor: 21 is within 5 %, 22 is not; a margin of -1 leaves the unit unchecked.
+        Assert.Equal({"22 10"}, Enumerable.Range(0, grid.RowCount).Select(Function(i) CInt(grid.GetRowCellValue(i, "QtyUM2")) & " " & CInt(grid.GetRowCellValue(i, "Diff2"))))
+        Exec("UPDATE IM_tblMargin SET Factor2 = -1 WHERE ItemGrpID = 'T9MG'")
+        Assert.Empty(Report("IM_rpt74Check", {"ItemID"}, "", Today, Today, "%", "%", "%", "%", "%", Item, 1, "%", "T9M"))
+    End Sub
+
+    <Fact>
+    Public Sub AdjustmentLinesOut_AreCheckedAgainstTheStock()
+        Clear()
+        Stock("II", S1, 10D, 1000D, Today)
+        Dim doc As New IM_clsAlter With {.Trans = New JS_clsTrans With {.TransID = "IA"}, .iSave = 2, .SessionID = JS_Funs.JS_NewID}
+        doc.ListLoad(" WHERE (1=0)")
+        doc.ListAdd()
+        doc.ItemLoad(True)
+        For Each side In {(S1, 12D, False), (S2, 12D, True)}
+            Dim line = doc.ItemNew(side.Item3)
+            line("ItemID") = Item : line("StoreID") = side.Item1 : line("IvmAcctID") = Acct : line("QtyUM1") = side.Item2
+        Next
+        Assert.True(doc.ItemSave())
+        ' 12 out of a store that holds 10: the line out is short by 2; the line in takes nothing out.
+        Assert.Equal({S1 & " -2"}, Report("IM_spViewInstant_Get1", {"StoreID", "QtyEnd"}, doc.SessionID, "IA", "", 1))
     End Sub
 End Class

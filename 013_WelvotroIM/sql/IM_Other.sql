@@ -84,6 +84,7 @@ CREATE TABLE IM_tblConfirmItem (
     IvmAcctID VARCHAR(50)   NOT NULL DEFAULT '',
     Remark1   VARCHAR(250)  NOT NULL DEFAULT '',
     Remark2   VARCHAR(250)  NOT NULL DEFAULT '',
+    IsFixed   BOOLEAN       NOT NULL DEFAULT 0,
     iRow      INT           NOT NULL DEFAULT 0,
     KEY (MRowID), KEY (IVDRowID)
 );
@@ -538,9 +539,9 @@ BEGIN
         DELETE i FROM IM_tblConfirmItem i
          WHERE i.MRowID = vID AND NOT EXISTS (SELECT 1 FROM IM_tmpConfirmItem t WHERE t.SessionID = SessionID AND t.RowID = i.RowID AND t.IsDel = 0);
         REPLACE INTO IM_tblConfirmItem (RowID, MRowID, IVmRowID, IVDRowID, ViewI3ID, AbcID, LotID, QtyUM1, QtyUM2, QtyUM3, CostUM1, CostUM2,
-               CostAmt, StoreID, LocalID, IvmAcctID, Remark1, Remark2, iRow)
+               CostAmt, StoreID, LocalID, IvmAcctID, Remark1, Remark2, IsFixed, iRow)
         SELECT t.RowID, vID, t.IVmRowID, t.IVDRowID, t.ViewI3ID, t.AbcID, t.LotID, t.QtyUM1, t.QtyUM2, t.QtyUM3, t.CostUM1, t.CostUM2, t.CostAmt,
-               t.StoreID, t.LocalID, t.IvmAcctID, t.Remark1, t.Remark2, t.iRow
+               t.StoreID, t.LocalID, t.IvmAcctID, t.Remark1, t.Remark2, t.IsFixed, t.iRow
           FROM IM_tmpConfirmItem t WHERE t.SessionID = SessionID AND t.IsDel = 0;
         DELETE t FROM IM_tmpConfirmItem t WHERE t.SessionID = SessionID;
     END IF;
@@ -556,17 +557,17 @@ END //
 CREATE PROCEDURE IM_spConfirmItem_Save(IN SessionID VARCHAR(20), IN RowID VARCHAR(20), IN IVmRowID VARCHAR(20), IN IVDRowID VARCHAR(20),
     IN ViewI3ID VARCHAR(50), IN AbcID VARCHAR(50), IN LotID VARCHAR(50), IN QtyUM1 DECIMAL(18,4), IN QtyUM2 DECIMAL(18,4),
     IN QtyUM3 DECIMAL(18,4), IN CostUM1 DECIMAL(18,4), IN CostUM2 DECIMAL(18,4), IN CostAmt DECIMAL(18,4), IN StoreID VARCHAR(50),
-    IN LocalID VARCHAR(50), IN IvmAcctID VARCHAR(50), IN Remark1 VARCHAR(250), IN Remark2 VARCHAR(250), IN iRow INT, IN RowState VARCHAR(10))
+    IN LocalID VARCHAR(50), IN IvmAcctID VARCHAR(50), IN Remark1 VARCHAR(250), IN Remark2 VARCHAR(250), IN IsFixed BOOLEAN, IN iRow INT, IN RowState VARCHAR(10))
 BEGIN
     IF IFNULL(RowState, '') = 'Deleted' THEN
         IF IFNULL(RowID, '') <> '' THEN REPLACE INTO IM_tmpConfirmItem (SessionID, RowID, IsDel) VALUES (SessionID, RowID, 1); END IF;
     ELSE
         REPLACE INTO IM_tmpConfirmItem (SessionID, RowID, IVmRowID, IVDRowID, ViewI3ID, AbcID, LotID, QtyUM1, QtyUM2, QtyUM3, CostUM1, CostUM2,
-               CostAmt, StoreID, LocalID, IvmAcctID, Remark1, Remark2, iRow)
+               CostAmt, StoreID, LocalID, IvmAcctID, Remark1, Remark2, IsFixed, iRow)
         VALUES (SessionID, IF(IFNULL(RowID, '') = '', LEFT(REPLACE(UUID(), '-', ''), 20), RowID), IFNULL(IVmRowID, ''), IFNULL(IVDRowID, ''),
                IFNULL(ViewI3ID, ''), IFNULL(AbcID, ''), IFNULL(LotID, ''), IFNULL(QtyUM1, 0), IFNULL(QtyUM2, 0), IFNULL(QtyUM3, 0),
                IFNULL(CostUM1, 0), IFNULL(CostUM2, 0), IFNULL(CostAmt, 0), IFNULL(StoreID, ''), IFNULL(LocalID, ''), IFNULL(IvmAcctID, ''),
-               IFNULL(Remark1, ''), IFNULL(Remark2, ''), IFNULL(iRow, 0));
+               IFNULL(Remark1, ''), IFNULL(Remark2, ''), IFNULL(IsFixed, 0), IFNULL(iRow, 0));
     END IF;
 END //
 
@@ -575,9 +576,11 @@ CREATE PROCEDURE IM_spConfirmItem_Out(IN `From` TEXT, IN Arg VARCHAR(50))
 BEGIN
     SET @IM_arg = Arg;
     SET @IM_sql = CONCAT('SELECT q.RowID, q.IVmRowID, q.IVDRowID, q.IVDRowID AS dRowID, q.ViewI3ID, q.AbcID, q.LotID, q.QtyUM1, q.QtyUM2, q.QtyUM3, ',
-        'q.CostUM1, q.CostUM2, q.CostAmt, q.StoreID, q.LocalID, q.IvmAcctID, q.Remark1, q.Remark2, q.iRow, IFNULL(e.DocumentID, '''') AS DocumentID, ',
+        'q.CostUM1, q.CostUM2, q.CostAmt, q.StoreID, q.LocalID, q.IvmAcctID, q.Remark1, q.Remark2, q.IsFixed, q.iRow, IFNULL(e.DocumentID, '''') AS DocumentID, ',
         'IFNULL(i.ItemID, '''') AS ItemID, IFNULL(i.ColorID, '''') AS ColorID, IFNULL(i.SizeID, '''') AS SizeID, IFNULL(i.QtyUM1, 0) AS QtyIV1, ',
-        'IFNULL(c.ItemName1, '''') AS ItemName1, IFNULL(c.UMID1, '''') AS UMID1, IFNULL(c.UMID2, '''') AS UMID2, IFNULL(l.LotNo, '''') AS LotNo ',
+        'IFNULL(c.ItemName1, '''') AS ItemName1, IFNULL(c.UMID1, '''') AS UMID1, IFNULL(c.UMID2, '''') AS UMID2, IFNULL(c.UMID3, '''') AS UMID3, ',
+        'IFNULL(c.Factor1, 1) AS Factor1, IFNULL(c.Factor3, 1) AS Factor3, IFNULL(c.iDecUM1, 2) AS iDecUM1, IFNULL(c.iDecUM2, 2) AS iDecUM2, ',
+        'IFNULL(c.iDecUM3, 2) AS iDecUM3, IFNULL(l.LotNo, '''') AS LotNo ',
         ' FROM (SELECT q.* ', `From`, ') q', ' LEFT JOIN IM_tblEntryItem i ON i.RowID = q.IVDRowID LEFT JOIN GA_tblEntry e ON e.MRowID = q.IVmRowID ',
         'LEFT JOIN CL_tblItemList c ON c.ItemID = i.ItemID LEFT JOIN CL_tblItemLot l ON l.LotID = q.LotID ORDER BY q.iRow');
     PREPARE IM_stmt FROM @IM_sql;
@@ -605,7 +608,7 @@ BEGIN
            IF(IFNULL(IsLoad, 0), k.QtyUM1, i.QtyUM1 - IFNULL((SELECT SUM(f.QtyUM1) FROM IM_tblConfirmItem f WHERE f.IVDRowID = i.RowID), 0)) AS QtyUM1,
            IF(IFNULL(IsLoad, 0), k.QtyUM2, i.QtyUM2) AS QtyUM2, IF(IFNULL(IsLoad, 0), k.QtyUM3, i.QtyUM3) AS QtyUM3,
            IF(i.QtyUM1 = 0, 0, i.CostAmt / i.QtyUM1) AS CostUM1, IF(i.QtyUM2 = 0, 0, i.CostAmt / i.QtyUM2) AS CostUM2, i.CostAmt, i.StoreID,
-           i.LocalID, i.IvmAcctID, i.Remark1, i.Remark2, i.iRow
+           i.LocalID, i.IvmAcctID, i.Remark1, i.Remark2, i.IsFixed, i.iRow
       FROM IM_tblEntryItem i
       LEFT JOIN CZ_tblItemList k ON k.SessionID = SessionID AND k.dRowID = i.RowID
      WHERE (IFNULL(StoreID, '') = '' OR i.StoreID = StoreID)
@@ -871,7 +874,8 @@ END //
 CREATE PROCEDURE IM_spEvaluteItem_Load(IN MRowID VARCHAR(20), IN IsTmp BOOLEAN)
 BEGIN
     SELECT i.ItemID, IFNULL(c.ItemName1, '') AS ItemName1, i.ColorID, i.SizeID, IFNULL(c.UMID1, '') AS UMID1, IFNULL(c.UMID2, '') AS UMID2,
-           i.CostUM1, i.CostUM2, i.Remark
+           i.CostUM1, i.CostUM2, i.Remark, CAST(1 AS DECIMAL(18,6)) AS Factor1,
+           CAST(IF(i.CostUM1 = 0, 1, i.CostUM2 / i.CostUM1) AS DECIMAL(18,6)) AS Factor2
       FROM IM_tblEvaluteItem i LEFT JOIN CL_tblItemList c ON c.ItemID = i.ItemID
      WHERE IF(IFNULL(IsTmp, 0), i.SessionID = MRowID, i.MRowID = MRowID AND i.SessionID = '')
      ORDER BY i.ItemID;

@@ -214,3 +214,35 @@ BEGIN
 END //
 
 DELIMITER ;
+
+DELIMITER //
+
+-- IM74: the stock lines from Date1 to Date2 whose quantity in unit 2 (or 3) strays from unit 1 times the item's factor (Factor1,
+-- Factor3) by more than the margin % that IMZM sets for the item's group (none set: 0; -1: that unit is not checked). Diff2/Diff3
+-- are the strays in %; the rows are left in z<OutputName>_IM_tmp74Check for the pivot.
+CREATE PROCEDURE IM_rpt74Check(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN TransID VARCHAR(250), IN ObjectID VARCHAR(250),
+    IN StoreID VARCHAR(250), IN LocalID VARCHAR(250), IN ItemGrpID VARCHAR(250), IN ItemID VARCHAR(250), IN IsReturn BOOLEAN,
+    IN CreatorID VARCHAR(250), IN OutputName VARCHAR(100))
+BEGIN
+    CALL IM_spRpt_Lines(Date2, '', 0, NULL, '', StoreID, LocalID, ItemGrpID, ItemID, '', '', '', 1, 1, 1, 1, 1, 1, 1);
+    DROP TEMPORARY TABLE IF EXISTS IM_ttOut;
+    CREATE TEMPORARY TABLE IM_ttOut AS
+    SELECT x.*, IF(x.Std2 = 0, 0, ROUND(100 * (x.QtyUM2 - x.Std2) / x.Std2, 2)) AS Diff2, IF(x.Std3 = 0, 0, ROUND(100 * (x.QtyUM3 - x.Std3) / x.Std3, 2)) AS Diff3
+      FROM (SELECT r.MRowID, r.TransID, r.DocumentID, r.DocumentDate, r.Memo1, r.ObjectID, IFNULL(o.ObjectName1, '') AS ObjectName1, r.BranchID,
+                   e.CreatorID, r.ItemID, r.ItemName1, r.ItemGrpID, r.StoreID, r.LocalID, r.IsInput, r.UMID1, r.QtyUM1, r.UMID2, r.QtyUM2, r.UMID3,
+                   r.QtyUM3, c.Factor1, c.Factor3, IF(r.QtyUM1 = 0, 0, r.QtyUM2 / r.QtyUM1) AS RFactor1, IF(r.QtyUM1 = 0, 0, r.QtyUM3 / r.QtyUM1) AS RFactor3,
+                   IF(r.UMID2 IN ('', r.UMID1), 0, ROUND(r.QtyUM1 * c.Factor1, c.iDecUM2)) AS Std2,
+                   IF(r.UMID3 IN ('', r.UMID1), 0, ROUND(r.QtyUM1 * c.Factor3, c.iDecUM3)) AS Std3,
+                   IFNULL(m.Factor2, 0) AS Margin2, IFNULL(m.Factor3, 0) AS Margin3
+              FROM IM_ttRpt r JOIN GA_tblEntry e ON e.MRowID = r.MRowID JOIN CL_tblItemList c ON c.ItemID = r.ItemID
+              LEFT JOIN CL_tblObjectList o ON o.ObjectID = r.ObjectID LEFT JOIN IM_tblMargin m ON m.ItemGrpID = r.ItemGrpID
+             WHERE r.DocumentDate >= Date1 AND IM_fnIn(r.TransID, TransID) AND IM_fnIn(r.ObjectID, ObjectID) AND IM_fnIn(e.CreatorID, CreatorID)) x
+     WHERE (x.Std2 <> 0 AND x.Margin2 <> -1 AND ABS(x.QtyUM2 - x.Std2) > x.Margin2 * x.Std2 / 100)
+        OR (x.Std3 <> 0 AND x.Margin3 <> -1 AND ABS(x.QtyUM3 - x.Std3) > x.Margin3 * x.Std3 / 100);
+    CALL IM_spRpt_Keep(OutputName, 'IM_tmp74Check');
+    SELECT o.* FROM IM_ttOut o ORDER BY o.DocumentDate, o.DocumentID, o.ItemID;
+    DROP TEMPORARY TABLE IF EXISTS IM_ttOut;
+    DROP TEMPORARY TABLE IF EXISTS IM_ttRpt;
+END //
+
+DELIMITER ;

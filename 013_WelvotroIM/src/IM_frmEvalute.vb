@@ -20,8 +20,9 @@ Public Class IM_frmEvalute
 #Region "Lookups"
     Private Sub Item_DataLoad()
         Dim SearchX As JS_SearchX = TryCast(dgvItem.Columns("ItemID").ColumnEdit, JS_SearchX)
+        Dim Items As New CL_slkItemList
         Dim q = From row In JS_dtItem Where row.Field(Of Byte)("iItem") > 0 Select row
-        With New CL_slkItemList
+        With Items
             .SearchX = SearchX
             .DataSet(JS_Data.JS_Linq2Table(q, JS_dtItem))
         End With
