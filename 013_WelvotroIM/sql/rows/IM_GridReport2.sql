@@ -65,3 +65,30 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('IM88', 'FeeQty', 'FeeQty', N'SL tính phí', 90, 2, 0, 'N2', 7, 1, 1, 1),
 ('IM88', 'FeeUnit', 'FeeUnit', N'Đơn giá phí', 90, 2, 0, 'N0', 8, 0, 1, 1),
 ('IM88', 'FeeAmt', 'FeeAmt', N'Chi phí', 110, 2, 0, 'N0', 9, 1, 1, 1);
+
+-- The quantity check (IM74): each stock line whose unit 2 or 3 strays past its group's margin (IMZM), with the quantity the factor gives.
+INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly, IsCount, IsFilterRow, IsGroupPanel, IsShowFooter) VALUES
+(N'IM74', N'Kiểm tra định lượng', 1, 1, 1, 0, 1);
+
+INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex, IsSum, IsAllowEdit, IsVisible) VALUES
+('IM74', 'DocumentDate', 'DocumentDate', N'Ngày', 80, 3, 0, '', 0, 0, 0, 1),
+('IM74', 'DocumentID', 'DocumentID', N'Số chứng từ', 100, 4, 0, '', 1, 0, 0, 1),
+('IM74', 'TransID', 'TransID', N'Loại', 50, 4, 0, '', 2, 0, 0, 1),
+('IM74', 'ObjectName1', 'ObjectName1', N'Đối tượng', 160, 4, 0, '', 3, 0, 0, 1),
+('IM74', 'StoreID', 'StoreID', N'Kho', 70, 4, 0, '', 4, 0, 0, 1),
+('IM74', 'ItemID', 'ItemID', N'Mã hàng', 100, 4, 0, '', 5, 0, 0, 1),
+('IM74', 'ItemName1', 'ItemName1', N'Tên hàng', 200, 4, 0, '', 6, 0, 0, 1),
+('IM74', 'UMID1', 'UMID1', N'ĐVT 1', 50, 4, 0, '', 7, 0, 0, 1),
+('IM74', 'QtyUM1', 'QtyUM1', N'Số lượng 1', 90, 2, 0, 'N2', 8, 1, 0, 1),
+('IM74', 'UMID2', 'UMID2', N'ĐVT 2', 50, 4, 0, '', 9, 0, 0, 1),
+('IM74', 'QtyUM2', 'QtyUM2', N'Số lượng 2', 90, 2, 0, 'N2', 10, 1, 0, 1),
+('IM74', 'Std2', 'Std2', N'SL 2 theo hệ số', 90, 2, 0, 'N2', 11, 1, 0, 1),
+('IM74', 'Diff2', 'Diff2', N'Lệch ĐVT 2 %', 80, 2, 0, 'N2', 12, 0, 0, 1),
+('IM74', 'Margin2', 'Margin2', N'Biên độ ĐVT 2 %', 80, 2, 0, 'N2', 13, 0, 0, 1),
+('IM74', 'UMID3', 'UMID3', N'ĐVT 3', 50, 4, 0, '', 14, 0, 0, 1),
+('IM74', 'QtyUM3', 'QtyUM3', N'Số lượng 3', 90, 2, 0, 'N2', 15, 1, 0, 1),
+('IM74', 'Std3', 'Std3', N'SL 3 theo hệ số', 90, 2, 0, 'N2', 16, 1, 0, 1),
+('IM74', 'Diff3', 'Diff3', N'Lệch ĐVT 3 %', 80, 2, 0, 'N2', 17, 0, 0, 1),
+('IM74', 'Margin3', 'Margin3', N'Biên độ ĐVT 3 %', 80, 2, 0, 'N2', 18, 0, 0, 1),
+('IM74', 'Memo1', 'Memo1', N'Diễn giải', 200, 4, 0, '', 19, 0, 0, 1),
+('IM74', 'CreatorID', 'CreatorID', N'Người tạo', 80, 4, 0, '', 20, 0, 0, 1);
