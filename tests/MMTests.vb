@@ -453,4 +453,48 @@ Public Class MMTests
         Assert.Equal({"0|1"}, Rows("SELECT CONCAT(iLocked, '|', iTree) FROM MM_tblMasterP WHERE MRowID = 'T38P7'"))
         Exec("CALL MM_spMaster_Del('T38P7')")
     End Sub
+
+    ' Machine category T38C with machines A (80 a day of plan group T38K) and B (40 a day), and plan T38PS whose line asks 120 of the
+    ' product (of group T38K) for a sales order line delivered in 20 days; no schedule yet.
+    Private Shared Sub Machines()
+        Items()
+        Exec("INSERT IGNORE INTO EM_tblCategory (MacCateID, MacCateName1) VALUES ('T38C', 'Máy thử')")
+        Exec("REPLACE INTO CL_tblItemPlan (ItemPlanID, ItemPlanName1, MacCateID) VALUES ('T38K', 'Nhóm thử', 'T38C')")
+        Exec("REPLACE INTO EM_tblModel (ModelID, MacCateID, WorkShift, ShiftHour) VALUES ('T38MD', 'T38C', 1, 8)")
+        Exec("REPLACE INTO EM_tblMachine (MachineID, MachineName1, ModelID, MacCateID) VALUES ('T38A', 'Máy A', 'T38MD', 'T38C'), ('T38B', 'Máy B', 'T38MD', 'T38C')")
+        Exec("REPLACE INTO MM_tblCapacityItem (MachineID, ItemPlanID, HourQty) VALUES ('T38A', 'T38K', 10), ('T38B', 'T38K', 5)")
+        Exec("UPDATE CL_tblItemList SET ItemPlanID = 'T38K' WHERE ItemID = '" & Product & "'")
+        Exec("DELETE FROM MM_tblMachineSche WHERE MPMRowID = 'T38PS'")
+        Exec("REPLACE INTO MM_tblMaster (MRowID, MasterID, MasterDate) VALUES ('T38PS', 'T38P-S', CURDATE())")
+        Exec("REPLACE INTO MM_tblMasterR (RowID, MRowID, ItemID, QtyUM1, DevDate, SODRowID) VALUES ('T38RS', 'T38PS', '" & Product & "', 120, CURDATE() + INTERVAL 20 DAY, 'T38SOD')")
+    End Sub
+
+    ' MS: the category's plan item still to lay goes through the wizard (machines picked, laid day by day, saved); reloaded, the
+    ' machines carry it and nothing is left to lay.
+    <Fact>
+    Public Sub MachineSchedule_LaysAPlanItemOnTheMachinesAndShowsItAgain()
+        Machines()
+        Dim screen = Session.Open("MS")
+        Session.Enter(screen, "cmbMacCateID", "T38C")
+        Session.Enter(screen, "cldDate2", Today.AddDays(6))
+        Session.Press(screen, "btnData")
+        Dim items = Session.Find(Of GridView)(CType(Member(screen, "ucPage3"), Control), "dgvItem")
+        Assert.Equal("120", CDec(items.GetDataRow(0)("RemainQty")).ToString("0"))
+        OnDialog(Of MM.MM_frmMachineScheB)(Sub() GetType(GridView).GetMethod("OnRowCellClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).
+                                                     Invoke(items, {0, items.Columns("ItemID"), MouseButtons.Left, 2, Point.Empty}),
+                                           Sub(f)
+                                               Session.Press(f, "btnPivot")
+                                               Dim machines = Session.Find(Of Welvotro.Libs.JS_GridBand)(CType(Member(f, "ucStep2"), Control), "dgvStep2")
+                                               machines.CheckSelection.SelectRow(0, True) : machines.CheckSelection.SelectRow(1, True)
+                                               Session.Press(f, "btnPivot")
+                                               Session.Press(f, "btnPrint")
+                                               Session.Press(f, "btnPivot")
+                                           End Sub)
+        Assert.Equal({"T38A|80", "T38B|40"}, Rows("SELECT MachineID, CAST(SUM(PlanQty) AS SIGNED) FROM MM_tblMachineSche WHERE MPMRowID = 'T38PS' GROUP BY MachineID ORDER BY MachineID"))
+        Session.Press(screen, "btnData")
+        Dim plan = Session.Find(Of GridView)(CType(Member(screen, "ucPage1"), Control), "dgvPlan1")
+        Assert.Equal({"T38A 80", "T38B 40"}, Enumerable.Range(0, plan.RowCount).Select(Function(i) plan.GetRowCellValue(i, "MachineID") & " " & CDec(plan.GetRowCellValue(i, "PlanQty")).ToString("0")))
+        Assert.Equal(0, items.RowCount)
+        Exec("CALL MM_spMaster_Del('T38PS')")
+    End Sub
 End Class

@@ -134,6 +134,7 @@ BEGIN
     DELETE i FROM MM_tblMasterPitem i WHERE i.MRowID = MRowID;
     DELETE p FROM MM_tblMasterP p WHERE p.MRowID = MRowID;
     DELETE r FROM MM_tblMasterR r WHERE r.MRowID = MRowID;
+    DELETE s FROM MM_tblMachineSche s WHERE s.MPMRowID = MRowID;
     DELETE m FROM MM_tblMaster m WHERE m.MRowID = MRowID;
 END //
 
