@@ -497,4 +497,49 @@ Public Class MMTests
         Assert.Equal(0, items.RowCount)
         Exec("CALL MM_spMaster_Del('T38PS')")
     End Sub
+
+    ' MS's move: a picked machine's days from a date on move by n days unless one would pass its sales order's delivery (nothing moves,
+    ' the late day comes back); filling, its days lie on the next working days from the date + n, the empty days between them taken.
+    <Fact>
+    Public Sub MachineScheduleMove_RefusesToPassTheDeliveryAndFillsEmptyDays()
+        Machines()
+        Exec("INSERT INTO MM_tblMachineSche (MPMRowID, ViewI3ID, MachineID, PlanDate, PlanQty) VALUES ('T38PS', '" & Product & "||', 'T38A', CURDATE(), 80), ('T38PS', '" & Product & "||', 'T38A', CURDATE() + INTERVAL 3 DAY, 40)")
+        Exec("DELETE FROM CZ_tblSelectedList WHERE SessionID = 'T38MS'")
+        Exec("CALL CZ_spSelectedList_Save('T38MS', '', 'MS', '', 'T38A')")
+        Assert.Equal({"0|40"}, Rows("CALL MM_spMachineScheV_Set1('T38MS', CURDATE(), 19)").Select(Function(r) r.Split("|"c)(0) & "|" & CDec(r.Split("|"c)(5)).ToString("0")))
+        Assert.Equal({"0|80", "3|40"}, Rows("SELECT DATEDIFF(PlanDate, CURDATE()), CAST(PlanQty AS SIGNED) FROM MM_tblMachineSche WHERE MPMRowID = 'T38PS' ORDER BY PlanDate"))
+        Rows("CALL MM_spMachineScheV_Set2('T38MS', CURDATE(), 1)")
+        Dim expected = Enumerable.Range(1, 3).Where(Function(d) Today.AddDays(d).DayOfWeek <> DayOfWeek.Sunday).Take(2).Select(Function(d) d.ToString())
+        Assert.Equal(expected.Zip({"80", "40"}, Function(d, q) d & "|" & q), Rows("SELECT DATEDIFF(PlanDate, CURDATE()), CAST(PlanQty AS SIGNED) FROM MM_tblMachineSche WHERE MPMRowID = 'T38PS' ORDER BY PlanDate"))
+        Exec("CALL MM_spMaster_Del('T38PS')")
+    End Sub
+
+    ' The sheet as AP_ImportExcel saves it (z<OutputName>_<sheet>).
+    Private Shared Sub Sheet(name As String, columns As String)
+        Exec("DROP TABLE IF EXISTS `z" & JS_OutputName & "_" & name & "`")
+        Exec("CREATE TABLE `z" & JS_OutputName & "_" & name & "` AS " & columns)
+    End Sub
+
+    ' Excel: an order's sheet of products comes in as new product lines with the items' units; MN's sheet of norms is refused whole
+    ' while a material is unknown, and then makes the product's norm with its material.
+    <Fact>
+    Public Sub ExcelImport_TakesAnOrdersProductsAndMakesNormsOnlyOfKnownItems()
+        Items()
+        Sheet("MM_tmpOrderF", "SELECT '" & Product & "' AS FItemID, 12 AS QtyUM1, 'Từ Excel' AS Remark1")
+        Dim order As New MM.MM_clsOrder With {.Trans = New JS_clsTrans With {.TransID = "MO"}, .SessionID = "T38X"}
+        order.ListLoad(" WHERE 1 = 0")
+        order.ItemFLoad(False)
+        order.ItemFExcel()
+        Assert.Equal({Product & "|12|CAI|Từ Excel"}, order.ItemFData.Rows.Cast(Of DataRow).Select(Function(r) r("FItemID") & "|" & CDec(r("QtyUM1")).ToString("0") & "|" & r("UMID1") & "|" & r("Remark1")))
+        Sheet("MM_tmpNorm", "SELECT '" & Product & "' AS FItemID, '" & Material & "' AS MItemID, 2.5 AS QtyUM1 UNION ALL SELECT '" & Product & "', 'T38NONE', 1")
+        Dim norms As New MM.MM_clsNorm
+        Using Session.Answer(DialogResult.OK)
+            norms.NormImp()
+        End Using
+        Assert.Empty(Rows("SELECT MRowID FROM MM_tblNorm WHERE FItemID = '" & Product & "'"))
+        Exec("DELETE FROM `z" & JS_OutputName & "_MM_tmpNorm` WHERE MItemID = 'T38NONE'")
+        norms.NormImp()
+        Assert.Equal({"SX|" & Material & "|2.5"}, Rows("SELECT n.VerID, m.MItemID, CAST(m.QtyUM1 AS DECIMAL(18,1)) FROM MM_tblNorm n JOIN MM_tblNormM m ON m.MRowID = n.MRowID WHERE n.FItemID = '" & Product & "'"))
+        Items()
+    End Sub
 End Class

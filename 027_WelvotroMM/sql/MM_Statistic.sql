@@ -121,10 +121,11 @@ BEGIN
            SUBSTRING_INDEX(i.ViewI3ID, '|', 1) AS ItemID, IFNULL(c.ItemName1, '') AS ItemName1,
            SUBSTRING_INDEX(SUBSTRING_INDEX(i.ViewI3ID, '|', 2), '|', -1) AS ColorID, SUBSTRING_INDEX(i.ViewI3ID, '|', -1) AS SizeID,
            IFNULL(o.OrderID, '') AS MOID, IFNULL(c.UMID1, '') AS UMID1, IFNULL(c.UMID2, '') AS UMID2, i.EmpRowID AS EmpID
-      FROM MM_tblStatisticItem i
+      FROM (SELECT i.RowID, i.MRowID, i.StoreID, i.AbcID, i.LotID, i.StepID, i.UMID, i.QtyUM, i.QtyUM1, i.QtyUM2, i.QtyUM3, i.IsScrap, i.EmpRowID, i.ViewF3ID, i.ViewI3ID, i.SOMRowID, i.SODRowID, i.MPMRowID, i.MOMRowID, i.iRow FROM MM_tblStatisticItem i WHERE NOT IFNULL(IsTemp, 0) AND i.MRowID = MRowID
+            UNION ALL SELECT i.RowID, i.MRowID, i.StoreID, i.AbcID, i.LotID, i.StepID, i.UMID, i.QtyUM, i.QtyUM1, i.QtyUM2, i.QtyUM3, i.IsScrap, i.EmpRowID, i.ViewF3ID, i.ViewI3ID, i.SOMRowID, i.SODRowID, i.MPMRowID, i.MOMRowID, i.iRow FROM MM_tmpStatisticItem i WHERE IFNULL(IsTemp, 0) AND i.SessionID = MRowID) i
       LEFT JOIN CL_tblItemList c ON c.ItemID = SUBSTRING_INDEX(i.ViewI3ID, '|', 1) LEFT JOIN CL_tblItemLot l ON l.LotID = i.LotID
       LEFT JOIN MM_tblOrder o ON o.MRowID = i.MOMRowID
-     WHERE i.MRowID = MRowID ORDER BY i.iRow;
+     ORDER BY i.iRow;
 END //
 
 CREATE PROCEDURE MM_spStatisticItem_Save(IN SessionID VARCHAR(20), IN RowID VARCHAR(20), IN StoreID VARCHAR(50), IN AbcID VARCHAR(50),
@@ -160,8 +161,10 @@ END //
 CREATE PROCEDURE MM_spStatisticEmp_Load(IN MRowID VARCHAR(20), IN IsTemp BOOLEAN)
 BEGIN
     SELECT e.EmpRowID, e.EmpRowID AS EmpID, IFNULL(o.ObjectName1, '') AS EmpName1, e.WorkHour, e.IsNone, e.Remark
-      FROM MM_tblStatisticEmp e LEFT JOIN CL_tblObjectList o ON o.ObjectID = e.EmpRowID
-     WHERE e.MRowID = MRowID ORDER BY e.EmpRowID;
+      FROM (SELECT e.EmpRowID, e.WorkHour, e.IsNone, e.Remark FROM MM_tblStatisticEmp e WHERE NOT IFNULL(IsTemp, 0) AND e.MRowID = MRowID
+            UNION ALL SELECT e.EmpRowID, e.WorkHour, e.IsNone, e.Remark FROM MM_tmpStatisticEmp e WHERE IFNULL(IsTemp, 0) AND e.SessionID = MRowID) e
+      LEFT JOIN CL_tblObjectList o ON o.ObjectID = e.EmpRowID
+     ORDER BY e.EmpRowID;
 END //
 
 CREATE PROCEDURE MM_spStatisticEmp_Save(IN SessionID VARCHAR(20), IN EmpRowID VARCHAR(50), IN WorkHour DECIMAL(18,4), IN IsNone BOOLEAN,
