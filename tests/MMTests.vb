@@ -542,4 +542,32 @@ Public Class MMTests
         Assert.Equal({"SX|" & Material & "|2.5"}, Rows("SELECT n.VerID, m.MItemID, CAST(m.QtyUM1 AS DECIMAL(18,1)) FROM MM_tblNorm n JOIN MM_tblNormM m ON m.MRowID = n.MRowID WHERE n.FItemID = '" & Product & "'"))
         Items()
     End Sub
+
+    ' MP: a plan saved after one with a detailed level was shown has no level yet, so its first level may be added.
+    <Fact>
+    Public Sub MasterPlan_ANewPlanSavedAfterOneWithALevelMayTakeItsFirstLevel()
+        Items()
+        Exec("REPLACE INTO MM_tblMaster (MRowID, MasterID, MasterDate, BranchID) VALUES ('T38P6', 'T38P-6', CURDATE(), '" & JS_BranchID & "')")
+        Exec("REPLACE INTO MM_tblMasterP (RowID, PRowID, MRowID, iTree) VALUES ('T38L6', 'T38L6', 'T38P6', 1)")
+        Dim screen = Session.Open("MP")
+        Dim list = Session.Find(Of GridView)(screen, "dgvList")
+        list.FocusedRowHandle = Enumerable.Range(0, list.RowCount).Single(Function(i) CStr(list.GetRowCellValue(i, "MRowID")) = "T38P6")
+        Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabList").SelectedTabPageIndex = 1
+        Application.DoEvents()
+        Dim bar = Session.Find(Of Control)(screen, "JS_ActionBar1")
+        Session.Press(bar, "btnAdd")
+        Session.Enter(screen, "txtMemo1", "T38 kế hoạch mới")
+        Dim lines = Session.Find(Of GridView)(screen, "dgvItemR")
+        GetType(DevExpress.XtraGrid.Views.Base.BaseView).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lines, {EventArgs.Empty})
+        lines.SetRowCellValue(0, "ItemID", Product)
+        lines.SetRowCellValue(0, "QtyUM1", 5D)
+        lines.SetRowCellValue(0, "DevDate", Today.AddDays(5))
+        Using Session.Answer(DialogResult.Cancel)
+            Session.Press(bar, "btnSave")
+        End Using
+        Assert.True(Session.Find(Of Button)(screen, "btnAdd").Enabled)
+        For Each id In Rows("SELECT MRowID FROM MM_tblMaster WHERE MRowID = 'T38P6' OR Memo1 = 'T38 kế hoạch mới'")
+            Exec("CALL MM_spMaster_Del('" & id & "')")
+        Next
+    End Sub
 End Class

@@ -219,9 +219,10 @@ Partial Public Class MM_frmMaster
 #Region "TreeMaster"
     Private Sub ButtonLock()
         If iStatus = 1 Then
-            ' Add is enabled only when the number of tree rows equals the current row's nudiTree
-            ' value.
-            btnAdd.Enabled = JS_ActionBar1.AddEnable AndAlso List.TreeBind.Count = nudiTree.Value
+            ' Add is enabled only when the number of tree rows equals the current row's level (0
+            ' with no row), read from the row: the bound box lags behind it and keeps the last
+            ' plan's level when the tree is empty.
+            btnAdd.Enabled = JS_ActionBar1.AddEnable AndAlso List.TreeBind.Count = If(List.TreeBind.Current Is Nothing, 0, List.TreeBind.Current("iTree"))
             btnEdit.Enabled = JS_ActionBar1.EditEnable AndAlso List.TreeBind.Count > 0
             ' Delete is enabled only when the selected tree row is at or after the last one, so
             ' levels can only be removed from the bottom up. Because And binds tighter than
@@ -242,13 +243,13 @@ Partial Public Class MM_frmMaster
             ' form its own menu ID.
             .MenuID += "I"
         End With
-        ' Moving to the last level first makes nudiTree and txtCRowID describe the deepest level,
+        ' Moving to the last level first makes the current row and txtCRowID describe the deepest level,
         ' so the new item becomes its child.
         List.TreeBind.MoveLast()
 
         With New MM_frmMasterItem
             .MasterP.MRowID = txtMRowID.Text
-            .MasterP.iTree = nudiTree.Value + 1
+            .MasterP.iTree = If(List.TreeBind.Current Is Nothing, 0, List.TreeBind.Current("iTree")) + 1
             ' A first-level item gets one new ID as both PRowID and CRowID. Deeper levels use the
             ' current CRowID as their parent and get a fresh CRowID.
             If .MasterP.iTree <= 1 Then
