@@ -453,4 +453,121 @@ Public Class MMTests
         Assert.Equal({"0|1"}, Rows("SELECT CONCAT(iLocked, '|', iTree) FROM MM_tblMasterP WHERE MRowID = 'T38P7'"))
         Exec("CALL MM_spMaster_Del('T38P7')")
     End Sub
+
+    ' Machine category T38C with machines A (80 a day of plan group T38K) and B (40 a day), and plan T38PS whose line asks 120 of the
+    ' product (of group T38K) for a sales order line delivered in 20 days; no schedule yet.
+    Private Shared Sub Machines()
+        Items()
+        Exec("INSERT IGNORE INTO EM_tblCategory (MacCateID, MacCateName1) VALUES ('T38C', 'Máy thử')")
+        Exec("REPLACE INTO CL_tblItemPlan (ItemPlanID, ItemPlanName1, MacCateID) VALUES ('T38K', 'Nhóm thử', 'T38C')")
+        Exec("REPLACE INTO EM_tblModel (ModelID, MacCateID, WorkShift, ShiftHour) VALUES ('T38MD', 'T38C', 1, 8)")
+        Exec("REPLACE INTO EM_tblMachine (MachineID, MachineName1, ModelID, MacCateID) VALUES ('T38A', 'Máy A', 'T38MD', 'T38C'), ('T38B', 'Máy B', 'T38MD', 'T38C')")
+        Exec("REPLACE INTO MM_tblCapacityItem (MachineID, ItemPlanID, HourQty) VALUES ('T38A', 'T38K', 10), ('T38B', 'T38K', 5)")
+        Exec("UPDATE CL_tblItemList SET ItemPlanID = 'T38K' WHERE ItemID = '" & Product & "'")
+        Exec("DELETE FROM MM_tblMachineSche WHERE MPMRowID = 'T38PS'")
+        Exec("REPLACE INTO MM_tblMaster (MRowID, MasterID, MasterDate) VALUES ('T38PS', 'T38P-S', CURDATE())")
+        Exec("REPLACE INTO MM_tblMasterR (RowID, MRowID, ItemID, QtyUM1, DevDate, SODRowID) VALUES ('T38RS', 'T38PS', '" & Product & "', 120, CURDATE() + INTERVAL 20 DAY, 'T38SOD')")
+    End Sub
+
+    ' MS: the category's plan item still to lay goes through the wizard (machines picked, laid day by day, saved); reloaded, the
+    ' machines carry it and nothing is left to lay.
+    <Fact>
+    Public Sub MachineSchedule_LaysAPlanItemOnTheMachinesAndShowsItAgain()
+        Machines()
+        Dim screen = Session.Open("MS")
+        Session.Enter(screen, "cmbMacCateID", "T38C")
+        Session.Enter(screen, "cldDate2", Today.AddDays(6))
+        Session.Press(screen, "btnData")
+        Dim items = Session.Find(Of GridView)(CType(Member(screen, "ucPage3"), Control), "dgvItem")
+        Assert.Equal("120", CDec(items.GetDataRow(0)("RemainQty")).ToString("0"))
+        OnDialog(Of MM.MM_frmMachineScheB)(Sub() GetType(GridView).GetMethod("OnRowCellClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).
+                                                     Invoke(items, {0, items.Columns("ItemID"), MouseButtons.Left, 2, Point.Empty}),
+                                           Sub(f)
+                                               Session.Press(f, "btnPivot")
+                                               Dim machines = Session.Find(Of Welvotro.Libs.JS_GridBand)(CType(Member(f, "ucStep2"), Control), "dgvStep2")
+                                               machines.CheckSelection.SelectRow(0, True) : machines.CheckSelection.SelectRow(1, True)
+                                               Session.Press(f, "btnPivot")
+                                               Session.Press(f, "btnPrint")
+                                               Session.Press(f, "btnPivot")
+                                           End Sub)
+        Assert.Equal({"T38A|80", "T38B|40"}, Rows("SELECT MachineID, CAST(SUM(PlanQty) AS SIGNED) FROM MM_tblMachineSche WHERE MPMRowID = 'T38PS' GROUP BY MachineID ORDER BY MachineID"))
+        Session.Press(screen, "btnData")
+        Dim plan = Session.Find(Of GridView)(CType(Member(screen, "ucPage1"), Control), "dgvPlan1")
+        Assert.Equal({"T38A 80", "T38B 40"}, Enumerable.Range(0, plan.RowCount).Select(Function(i) plan.GetRowCellValue(i, "MachineID") & " " & CDec(plan.GetRowCellValue(i, "PlanQty")).ToString("0")))
+        Assert.Equal(0, items.RowCount)
+        Exec("CALL MM_spMaster_Del('T38PS')")
+    End Sub
+
+    ' MS's move: a picked machine's days from a date on move by n days unless one would pass its sales order's delivery (nothing moves,
+    ' the late day comes back); filling, its days lie on the next working days from the date + n, the empty days between them taken.
+    <Fact>
+    Public Sub MachineScheduleMove_RefusesToPassTheDeliveryAndFillsEmptyDays()
+        Machines()
+        Exec("INSERT INTO MM_tblMachineSche (MPMRowID, ViewI3ID, MachineID, PlanDate, PlanQty) VALUES ('T38PS', '" & Product & "||', 'T38A', CURDATE(), 80), ('T38PS', '" & Product & "||', 'T38A', CURDATE() + INTERVAL 3 DAY, 40)")
+        Exec("DELETE FROM CZ_tblSelectedList WHERE SessionID = 'T38MS'")
+        Exec("CALL CZ_spSelectedList_Save('T38MS', '', 'MS', '', 'T38A')")
+        Assert.Equal({"0|40"}, Rows("CALL MM_spMachineScheV_Set1('T38MS', CURDATE(), 19)").Select(Function(r) r.Split("|"c)(0) & "|" & CDec(r.Split("|"c)(5)).ToString("0")))
+        Assert.Equal({"0|80", "3|40"}, Rows("SELECT DATEDIFF(PlanDate, CURDATE()), CAST(PlanQty AS SIGNED) FROM MM_tblMachineSche WHERE MPMRowID = 'T38PS' ORDER BY PlanDate"))
+        Rows("CALL MM_spMachineScheV_Set2('T38MS', CURDATE(), 1)")
+        Dim expected = Enumerable.Range(1, 3).Where(Function(d) Today.AddDays(d).DayOfWeek <> DayOfWeek.Sunday).Take(2).Select(Function(d) d.ToString())
+        Assert.Equal(expected.Zip({"80", "40"}, Function(d, q) d & "|" & q), Rows("SELECT DATEDIFF(PlanDate, CURDATE()), CAST(PlanQty AS SIGNED) FROM MM_tblMachineSche WHERE MPMRowID = 'T38PS' ORDER BY PlanDate"))
+        Exec("CALL MM_spMaster_Del('T38PS')")
+    End Sub
+
+    ' The sheet as AP_ImportExcel saves it (z<OutputName>_<sheet>).
+    Private Shared Sub Sheet(name As String, columns As String)
+        Exec("DROP TABLE IF EXISTS `z" & JS_OutputName & "_" & name & "`")
+        Exec("CREATE TABLE `z" & JS_OutputName & "_" & name & "` AS " & columns)
+    End Sub
+
+    ' Excel: an order's sheet of products comes in as new product lines with the items' units; MN's sheet of norms is refused whole
+    ' while a material is unknown, and then makes the product's norm with its material.
+    <Fact>
+    Public Sub ExcelImport_TakesAnOrdersProductsAndMakesNormsOnlyOfKnownItems()
+        Items()
+        Sheet("MM_tmpOrderF", "SELECT '" & Product & "' AS FItemID, 12 AS QtyUM1, 'Từ Excel' AS Remark1")
+        Dim order As New MM.MM_clsOrder With {.Trans = New JS_clsTrans With {.TransID = "MO"}, .SessionID = "T38X"}
+        order.ListLoad(" WHERE 1 = 0")
+        order.ItemFLoad(False)
+        order.ItemFExcel()
+        Assert.Equal({Product & "|12|CAI|Từ Excel"}, order.ItemFData.Rows.Cast(Of DataRow).Select(Function(r) r("FItemID") & "|" & CDec(r("QtyUM1")).ToString("0") & "|" & r("UMID1") & "|" & r("Remark1")))
+        Sheet("MM_tmpNorm", "SELECT '" & Product & "' AS FItemID, '" & Material & "' AS MItemID, 2.5 AS QtyUM1 UNION ALL SELECT '" & Product & "', 'T38NONE', 1")
+        Dim norms As New MM.MM_clsNorm
+        Using Session.Answer(DialogResult.OK)
+            norms.NormImp()
+        End Using
+        Assert.Empty(Rows("SELECT MRowID FROM MM_tblNorm WHERE FItemID = '" & Product & "'"))
+        Exec("DELETE FROM `z" & JS_OutputName & "_MM_tmpNorm` WHERE MItemID = 'T38NONE'")
+        norms.NormImp()
+        Assert.Equal({"SX|" & Material & "|2.5"}, Rows("SELECT n.VerID, m.MItemID, CAST(m.QtyUM1 AS DECIMAL(18,1)) FROM MM_tblNorm n JOIN MM_tblNormM m ON m.MRowID = n.MRowID WHERE n.FItemID = '" & Product & "'"))
+        Items()
+    End Sub
+
+    ' MP: a plan saved after one with a detailed level was shown has no level yet, so its first level may be added.
+    <Fact>
+    Public Sub MasterPlan_ANewPlanSavedAfterOneWithALevelMayTakeItsFirstLevel()
+        Items()
+        Exec("REPLACE INTO MM_tblMaster (MRowID, MasterID, MasterDate, BranchID) VALUES ('T38P6', 'T38P-6', CURDATE(), '" & JS_BranchID & "')")
+        Exec("REPLACE INTO MM_tblMasterP (RowID, PRowID, MRowID, iTree) VALUES ('T38L6', 'T38L6', 'T38P6', 1)")
+        Dim screen = Session.Open("MP")
+        Dim list = Session.Find(Of GridView)(screen, "dgvList")
+        list.FocusedRowHandle = Enumerable.Range(0, list.RowCount).Single(Function(i) CStr(list.GetRowCellValue(i, "MRowID")) = "T38P6")
+        Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabList").SelectedTabPageIndex = 1
+        Application.DoEvents()
+        Dim bar = Session.Find(Of Control)(screen, "JS_ActionBar1")
+        Session.Press(bar, "btnAdd")
+        Session.Enter(screen, "txtMemo1", "T38 kế hoạch mới")
+        Dim lines = Session.Find(Of GridView)(screen, "dgvItemR")
+        GetType(DevExpress.XtraGrid.Views.Base.BaseView).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lines, {EventArgs.Empty})
+        lines.SetRowCellValue(0, "ItemID", Product)
+        lines.SetRowCellValue(0, "QtyUM1", 5D)
+        lines.SetRowCellValue(0, "DevDate", Today.AddDays(5))
+        Using Session.Answer(DialogResult.Cancel)
+            Session.Press(bar, "btnSave")
+        End Using
+        Assert.True(Session.Find(Of Button)(screen, "btnAdd").Enabled)
+        For Each id In Rows("SELECT MRowID FROM MM_tblMaster WHERE MRowID = 'T38P6' OR Memo1 = 'T38 kế hoạch mới'")
+            Exec("CALL MM_spMaster_Del('" & id & "')")
+        Next
+    End Sub
 End Class
