@@ -78,53 +78,23 @@ Public Class SSTests
         Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1, UMID1, UMID2, UMID3, Factor1, Factor3, iDecUM2, iDecUM3) " &
              "VALUES ('T9SSW', 'Cuộn cân thử', 'KG', 'M', 'M', 2, 2, 2, 2)")
         Exec("DELETE FROM SS_tmpItemScale WHERE StoreID = 'T9SSK'")
-        Dim link = IO.Path.Combine(IO.Path.GetTempPath(), "welvotro-scale-test")
-        Dim exe = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(SSTests).Assembly.Location), "ScaleService.exe")
-        Dim scale = Process.Start(New ProcessStartInfo("mono", """" & exe & """ """ & link & """ 25.5") With {
-                                  .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardInput = True})
-        Dim screen As Form = Nothing
+        JS_dtStore = Nothing : Dim stores As New Welvotro.CL.CL_cmbStoreList   ' the stores again, with the one added
+        Dim screen = Session.Open("IE")
+        Dim saveOff As Boolean
         Try
-            scale.StandardOutput.ReadLine()
-            Call New SS_clsSetup With {.UserID = JS_LoginID, .PortName = link}.DataSave()
-            JS_dtStore = Nothing : Dim stores As New Welvotro.CL.CL_cmbStoreList   ' the stores again, with the one added
-            screen = Session.Open("IE")
             Session.Press(screen, "btnAdd")
-            ' The scale screen is modal: a timer weighs on it once as the user does, closes it whatever happens, and answers
-            ' any other modal window until F12 is done.
-            Dim failure As Exception = Nothing, saveOff As Boolean, until As Date = Nothing, weighed As Boolean
-            Dim timer As New Timer With {.Interval = 100}
-            AddHandler timer.Tick,
-                Sub()
-                    For Each m In Application.OpenForms.Cast(Of Form).Where(Function(o) o.Modal AndAlso Not TypeOf o Is SS_frmScaleItem).ToArray()
-                        m.DialogResult = DialogResult.Yes   ' a port that doesn't open is told in a message
-                    Next
-                    Dim f = Application.OpenForms.OfType(Of SS_frmScaleItem).FirstOrDefault()
-                    If f Is Nothing OrElse Not f.Visible OrElse weighed Then Exit Sub
-                    If until = Nothing Then until = Now.AddSeconds(20)   ' the weight must come within 20 s of the screen's showing
-                    Try
-                        If Session.Find(Of JS_CalcEdit)(f, "nudKgGross").Value = 0 Then
-                            If Now > until Then failure = New TimeoutException("no weight from the scale") : f.DialogResult = DialogResult.Cancel
-                            Exit Sub
-                        End If
-                        weighed = True
-                        Session.Enter(f, "txtBarcode", "T9SSW")
-                        KeyPress(Session.Find(Of Control)(f, "txtBarcode"), Keys.Enter)
-                        Session.Enter(f, "cmbStoreID", "T9SSK")
-                        Session.Enter(f, "nudKgPack1", 26D)   ' packing heavier than the gross: nothing to save
-                        Session.Press(f, "btnCalc")
-                        saveOff = Not Session.Find(Of Button)(f, "btnSave").Enabled
-                        Session.Enter(f, "nudKgPack1", 0.5D)
-                        Session.Press(f, "btnCalc")
-                        Session.Press(f, "btnSave")
-                    Catch ex As Exception
-                        failure = ex
-                    End Try
-                    If f.Visible Then f.DialogResult = DialogResult.Cancel
-                End Sub
-            timer.Start()
-            KeyPress(screen, Keys.F12)
-            timer.Dispose()
-            If failure IsNot Nothing Then Throw failure
+            Weigh(Of SS_frmScaleItem)(25.5D, Sub() KeyPress(screen, Keys.F12),
+                                      Sub(f)
+                                          Session.Enter(f, "txtBarcode", "T9SSW")
+                                          KeyPress(Session.Find(Of Control)(f, "txtBarcode"), Keys.Enter)
+                                          Session.Enter(f, "cmbStoreID", "T9SSK")
+                                          Session.Enter(f, "nudKgPack1", 26D)   ' packing heavier than the gross: nothing to save
+                                          Session.Press(f, "btnCalc")
+                                          saveOff = Not Session.Find(Of Button)(f, "btnSave").Enabled
+                                          Session.Enter(f, "nudKgPack1", 0.5D)
+                                          Session.Press(f, "btnCalc")
+                                          Session.Press(f, "btnSave")
+                                      End Sub)
             Assert.True(saveOff)
             Dim saved = Table("SELECT KgNet, KgPack1, QtyUM1, QtyUM2, QtyUM3 FROM SS_tmpItemScale WHERE StoreID = 'T9SSK'")
             Assert.Equal(1, saved.Rows.Count)
@@ -135,9 +105,117 @@ Public Class SSTests
             Assert.Equal({25D, 50D, "T9SSK"}, {CDec(lines.GetRowCellValue(line(0), "QtyUM1")), CDec(lines.GetRowCellValue(line(0), "QtyUM2")),
                                               CObj(lines.GetRowCellValue(line(0), "StoreID"))})
         Finally
-            scale.Kill()
-            If screen IsNot Nothing Then screen.Close()
+            screen.Close()
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Department T9SD with machine T9SMAC of category T9SCAT; on the daily report code (YPWW, YPPW, YPEW) of today's day
+    ''' shift, the machine's line making item (KG, M, M; 1 kg = 2 m) for order T9SMOF, and worker T9SE1. Opens the report read.
+    ''' </summary>
+    Private Shared Function DailyReport(code As String, item As String) As Form
+        Exec("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, IsDepartment) VALUES ('T9SD', 'Xưởng cân thử', 1)")
+        Exec("INSERT IGNORE INTO EM_tblCategory (MacCateID, MacCateName1, IsCap) VALUES ('T9SCAT', 'Máy cân thử', 1)")
+        Exec("INSERT IGNORE INTO EM_tblModel (ModelID, ModelName1, MacCateID) VALUES ('T9SMOD', 'Kiểu máy cân thử', 'T9SCAT')")
+        Exec("INSERT IGNORE INTO EM_tblMachine (MachineID, MachineName1, ModelID, DepartID) VALUES ('T9SMAC', 'Máy cân thử', 'T9SMOD', 'T9SD')")
+        Exec("INSERT IGNORE INTO HR_tblEmpList (EmpRowID, EmpID, EmpName) VALUES ('T9SER1', 'T9SE1', 'Công nhân cân thử')")
+        Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1, UMID1, UMID2, UMID3, Factor1, Factor3, iDecUM2, iDecUM3) " &
+             "VALUES ('" & item & "', 'Cuộn cân thử', 'KG', 'M', 'M', 2, 2, 2, 2)")
+        Exec("DELETE w FROM YP_tblDailyWork w JOIN YP_tblDailyList d ON d.MRowID = w.MRowID WHERE d.DepartID = 'T9SD'")
+        Exec("DELETE FROM YP_tblDailyList WHERE DepartID = 'T9SD'")
+        Exec("INSERT INTO YP_tblDailyList (MRowID, TransID, DepartID, MacCateID, WorkDate, ShiftCode) VALUES ('T9S" & code & "', '" &
+             code.Substring(0, 3) & "', 'T9SD', 'T9SCAT', CURDATE(), '1N')")
+        Exec("INSERT INTO YP_tblDailyWork (RowID, MRowID, ShiftSub, MachineID, ViewI3ID, UMID1, UMID2, MOfRowID) VALUES ('T9S" & code & "L', 'T9S" &
+             code & "', '1N1', 'T9SMAC', '" & item & "', 'KG', 'M', 'T9SMOF')")
+        JS_dtDepart = Nothing : JS_dtEmp2 = Nothing
+        Dim screen = Session.Open(code)
+        Session.Enter(screen, "slkDepartID", "T9SD")
+        Session.Enter(screen, "slkMacCateID", "T9SCAT")
+        Session.Enter(screen, "optShift", "1N1")
+        Session.Press(Session.Find(Of Control)(screen, "JS_PrintBar1"), "btnPrint")
+        Return screen
+    End Function
+
+    ' The weaving report (YPWW) opens the weaving scale on a double-click of its line's end-of-shift quantity: the roll's weight
+    ' read from the scale less its packing, times the rolls weighed, is saved as the line's end-of-shift and wage quantities;
+    ' the report read again shows them, and the scale opened again on the line shows its rolls.
+    <Fact>
+    Public Sub WeavingRollIsWeighedOntoItsLine()
+        Exec("DELETE FROM SS_tblWeaveSave WHERE RowID = 'T9SYPWWL'")
+        Dim screen = DailyReport("YPWW", "T9SSW")
+        Try
+            Dim lines = Session.Find(Of GridView)(screen, "dgbItem")
+            Weigh(Of SS_frmScaleWeave)(25.5D, Sub() DoubleClick(lines, 0, "QtyUM1EB"),
+                                       Sub(f)
+                                           Session.Enter(f, "nudRollCount", 2D)
+                                           Session.Enter(f, "nudKgPack2", 0.5D)
+                                           Session.Press(f, "btnCalc")
+                                           Session.Press(f, "btnSave")
+                                       End Sub)
+            Assert.Equal({25D, 100D}, Table("SELECT KgNet, QtyUM3EB FROM SS_tblWeaveSave WHERE RowID = 'T9SYPWWL'").Rows(0).ItemArray.Select(Function(v) CDec(v)))
+            Session.Press(Session.Find(Of Control)(screen, "JS_PrintBar1"), "btnPrint")
+            lines = Session.Find(Of GridView)(screen, "dgbItem")
+            Assert.Equal({50D, 100D, 50D, 100D}, {"QtyUM1EB", "QtyUM2EB", "SalaQty1", "SalaQty2"}.Select(Function(c) CDec(lines.GetRowCellValue(0, c))))
+            Dim rolls As Decimal
+            Weigh(Of SS_frmScaleWeave)(25.5D, Sub() DoubleClick(lines, 0, "QtyUM1EB"), Sub(f) rolls = Session.Find(Of JS_CalcEdit)(f, "nudRollCount").Value)
+            Assert.Equal(2D, rolls)
+        Finally
+            screen.Close()
+        End Try
+    End Sub
+
+    ' The packing report (YPPW) opens the packing scale on a double-click of a line of packed goods (item 06...): a package
+    ' weighed on the day shift's hours but dated yesterday is refused; dated today it is saved as a label of the line's
+    ' machine, shift, worker and production order, its net the weight read less its packing.
+    <Fact>
+    Public Sub PackageIsWeighedIntoALabel()
+        Exec("DELETE FROM SS_tblIdentityList WHERE MachineID = 'T9SMAC' AND TransID = 'YPP'")
+        Dim screen = DailyReport("YPPW", "06T9SS")
+        Dim refused As Boolean
+        Try
+            Weigh(Of SS_frmScalePackage)(25.4D, Sub() DoubleClick(Session.Find(Of GridView)(screen, "dgbItem"), 0, "ItemID"),
+                                         Sub(f)
+                                             Session.Enter(f, "slkEmp1ID", "T9SE1")
+                                             Session.Enter(f, "nudQuantitative", 250D)
+                                             Session.Press(f, "btnCalc")
+                                             Session.Enter(f, "cldWorkDate", Today.AddDays(-1))
+                                             Session.Press(f, "btnSave")
+                                             refused = f.DialogResult = DialogResult.None
+                                             Session.Enter(f, "cldWorkDate", Today)
+                                             Session.Press(f, "btnSave")
+                                         End Sub)
+        Finally
+            screen.Close()
+        End Try
+        Assert.True(refused)
+        Dim label = Table("SELECT ItemID, ShiftSub, Emp1RowID, RdRowID, DATE_FORMAT(WorkDate, '%Y%m%d'), KgNet, QtyUM1, QtyUM2, QtyUM3 " &
+                          "FROM SS_tblIdentityList WHERE MachineID = 'T9SMAC' AND TransID = 'YPP'")
+        Assert.Equal(1, label.Rows.Count)
+        Assert.Equal({"06T9SS", "1N1", "T9SER1", "T9SMOF", Today.ToString("yyyyMMdd"), "25", "25", "50", "50"},
+                     label.Rows(0).ItemArray.Select(Function(v) If(TypeOf v Is Decimal, CDec(v).ToString("0.##"), CStr(v))))
+    End Sub
+
+    ' The finishing report (YPEW) opens the finishing scale on a double-click of its line: the roll weighed is saved as a
+    ' label of the line's machine and shift, its net the weight read less its packing.
+    <Fact>
+    Public Sub FinishedRollIsWeighedIntoALabel()
+        Exec("DELETE FROM SS_tblIdentityList WHERE MachineID = 'T9SMAC' AND TransID = 'YPE'")
+        Dim screen = DailyReport("YPEW", "T9SSW")
+        Try
+            Weigh(Of SS_frmScaleEnded)(25.4D, Sub() DoubleClick(Session.Find(Of GridView)(screen, "dgbItem"), 0, "ItemID"),
+                                       Sub(f)
+                                           Session.Enter(f, "slkEmp1ID", "T9SE1")
+                                           Session.Enter(f, "nudQuantitative", 250D)
+                                           Session.Enter(f, "nudKgPack1", 0.4D)
+                                           Session.Press(f, "btnCalc")
+                                           Session.Press(f, "btnSave")
+                                       End Sub)
+        Finally
+            screen.Close()
+        End Try
+        Dim label = Table("SELECT ItemID, ShiftSub, KgNet, QtyUM1, QtyUM2 FROM SS_tblIdentityList WHERE MachineID = 'T9SMAC' AND TransID = 'YPE'")
+        Assert.Equal(1, label.Rows.Count)
+        Assert.Equal({"T9SSW", "1N1", "25", "25", "50"}, label.Rows(0).ItemArray.Select(Function(v) If(TypeOf v Is Decimal, CDec(v).ToString("0.##"), CStr(v))))
     End Sub
 
     ' The packing list as YP's packing report opens it on a pallet's label (MenuAllow.EntryID): packages scanned onto the pallet
@@ -188,6 +266,54 @@ Public Class SSTests
         Finally
             screen.Close()
         End Try
+    End Sub
+
+    ' Opens a scale screen (open) with the scale stand-in (stubs/Scale) sending weight on the setup's port; once the weight has
+    ' reached the screen's gross box, work weighs on it. The screen is closed whatever happens, and any other modal window
+    ' (a port that doesn't open is told in a message) is answered.
+    Private Shared Sub Weigh(Of T As Form)(weight As Decimal, open As Action, work As Action(Of T))
+        Dim link = IO.Path.Combine(IO.Path.GetTempPath(), "welvotro-scale-test")
+        Dim exe = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(SSTests).Assembly.Location), "ScaleService.exe")
+        Dim scale = Process.Start(New ProcessStartInfo("mono", """" & exe & """ """ & link & """ " & weight.ToString(Globalization.CultureInfo.InvariantCulture)) With {
+                                  .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardInput = True})
+        Dim failure As Exception = Nothing, until As Date = Nothing, weighed As Boolean
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick,
+            Sub()
+                For Each m In Application.OpenForms.Cast(Of Form).Where(Function(o) o.Modal AndAlso Not TypeOf o Is T).ToArray()
+                    m.DialogResult = DialogResult.Yes
+                Next
+                Dim f = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(o) o.Visible)
+                If f Is Nothing OrElse weighed Then Exit Sub
+                If until = Nothing Then until = Now.AddSeconds(20)   ' the weight must come within 20 s of the screen's showing
+                Try
+                    If Session.Find(Of JS_CalcEdit)(f, "nudKgGross").Value <> weight Then
+                        If Now < until Then Exit Sub
+                        Throw New TimeoutException("no weight from the scale")
+                    End If
+                    weighed = True
+                    work(f)
+                Catch ex As Exception
+                    weighed = True : failure = ex
+                End Try
+                If f.Visible AndAlso f.DialogResult = DialogResult.None Then f.DialogResult = DialogResult.Cancel
+            End Sub
+        Try
+            scale.StandardOutput.ReadLine()
+            Call New SS_clsSetup With {.UserID = JS_LoginID, .PortName = link}.DataSave()
+            timer.Start()
+            open()
+        Finally
+            timer.Dispose()
+            scale.Kill()
+        End Try
+        If failure IsNot Nothing Then Throw failure
+        Assert.True(weighed, GetType(T).Name & " didn't open")
+    End Sub
+
+    Private Shared Sub DoubleClick(lines As GridView, row As Integer, column As String)
+        GetType(GridView).GetMethod("OnRowCellClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).
+            Invoke(lines, {row, lines.Columns(column), MouseButtons.Left, 2, Point.Empty})
     End Sub
 
     Private Shared Sub KeyPress(ctl As Control, key As Keys)

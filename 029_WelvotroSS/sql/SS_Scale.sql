@@ -108,7 +108,8 @@ BEGIN
       FROM SS_tmpItemScale t LEFT JOIN CL_tblItemList i ON i.ItemID = SUBSTRING_INDEX(t.ViewI3ID, '|', 1) WHERE t.SessionID = IFNULL(SessionID, '') ORDER BY t.RowNo DESC;
 END //
 
--- A roll weighed on its weaving line: saved again it replaces the row.
+-- A roll weighed on its weaving line: saved again it replaces the row; the line of the weaving report (YP_tblDailyWork) takes
+-- its workers, end-of-shift quantities, wage quantities and roll count.
 CREATE PROCEDURE SS_spWeaveSave_Save(IN RowID VARCHAR(20), IN MRowID VARCHAR(20), IN MachineID VARCHAR(50), IN Emp1RowID VARCHAR(20),
     IN Emp2RowID VARCHAR(20), IN Emp3RowID VARCHAR(20), IN Emp4RowID VARCHAR(20), IN ViewI3ID VARCHAR(50), IN ShiftSub VARCHAR(10),
     IN KgPack1 DECIMAL(18,4), IN KgPack2 DECIMAL(18,4), IN KgNet DECIMAL(18,4), IN QtyUM1EB DECIMAL(18,4), IN QtyUM2EB DECIMAL(18,4),
@@ -121,6 +122,11 @@ BEGIN
             IFNULL(Emp4RowID, ''), IFNULL(ViewI3ID, ''), IFNULL(ShiftSub, ''), IFNULL(KgPack1, 0), IFNULL(KgPack2, 0), IFNULL(KgNet, 0),
             IFNULL(QtyUM1EB, 0), IFNULL(QtyUM2EB, 0), IFNULL(QtyUM3EB, 0), IFNULL(SalaQty1, 0), IFNULL(SalaQty2, 0), IFNULL(RollCount, 0),
             IFNULL(IsPaused, 0), IFNULL(CreatorID, ''));
+    UPDATE YP_tblDailyWork w
+       SET w.EmpRow1ID = IFNULL(Emp1RowID, ''), w.EmpRow2ID = IFNULL(Emp2RowID, ''), w.EmpRow3ID = IFNULL(Emp3RowID, ''),
+           w.EmpRow4ID = IFNULL(Emp4RowID, ''), w.QtyUM1EB = IFNULL(QtyUM1EB, 0), w.QtyUM2EB = IFNULL(QtyUM2EB, 0),
+           w.SalaQty1 = IFNULL(SalaQty1, 0), w.SalaQty2 = IFNULL(SalaQty2, 0), w.RollCount = IFNULL(RollCount, 0)
+     WHERE w.RowID = RowID;
 END //
 
 -- The day's labels of a shift, one row a machine, order and item, with their totals.

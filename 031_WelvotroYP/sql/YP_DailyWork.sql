@@ -151,7 +151,9 @@ BEGIN
            IFNULL(f.FItemID, w.ViewI3ID) AS FItemID, IFNULL(f.SOMRowID, '') AS SOMRowID, IFNULL(l.DepartID, '') AS DepartID,
            IFNULL(m.MachineName2, '') AS MachineName2, IFNULL(i.UMID3, '') AS UMID3, CAST(0 AS DECIMAL(18,4)) AS QtyUM1BB,
            CAST(0 AS DECIMAL(18,4)) AS QtyUM2BB, IFNULL(i.Factor1, 0) AS Factor1, IFNULL(i.Factor3, 0) AS Factor3,
-           IFNULL(i.iDecUM1, 0) AS iDecUM1, IFNULL(i.iDecUM2, 0) AS iDecUM2, IFNULL(i.iDecUM3, 0) AS iDecUM3
+           CAST(IFNULL(i.iDecUM1, 0) AS INT) AS iDecUM1, CAST(IFNULL(i.iDecUM2, 0) AS INT) AS iDecUM2,
+           CAST(IFNULL(i.iDecUM3, 0) AS INT) AS iDecUM3,
+           IFNULL(i.IsAbc, 0) AS IsAbc, 0 AS Factor2M, 0 AS Factor3M, 0 AS FactorQ
       FROM (SELECT t.* FROM YP_tblDailyWork t WHERE t.MRowID = MRowID AND t.ShiftSub = ShiftSub
             UNION ALL
             SELECT REPLACE(UUID(), '-', ''), MRowID, ShiftSub, c.MachineID, '', '', '', '', 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0,

@@ -43,6 +43,7 @@ BEGIN
                  WHEN 'Emp12ID' THEN N'NV 12' WHEN 'Emp13ID' THEN N'NV 13' WHEN 'Emp14ID' THEN N'NV 14' WHEN 'Emp15ID' THEN N'NV 15'
                  WHEN 'Emp16ID' THEN N'NV 16' WHEN 'Emp17ID' THEN N'NV 17' WHEN 'Emp18ID' THEN N'NV 18' WHEN 'Emp19ID' THEN N'NV 19'
                  WHEN 'Emp20ID' THEN N'NV 20'
+                 WHEN 'QtyUM1SS' THEN N'SL đầu ca (1)' WHEN 'QtyUM2SS' THEN N'SL đầu ca (2)' WHEN 'QtyUM1EB' THEN N'SL cuối ca (1)' WHEN 'QtyUM2EB' THEN N'SL cuối ca (2)'
                  ELSE nm END,
                 IF(ty = 4, 110, 80), ty, ed, IF(ty = 2, 'N2', ''), i, IF(nm IN ('RowID', 'MRowID', 'EmpRowID'), 0, 1),
                 IF(ty = 2, 1, 0), IF(ed IN (0, 5), 0, 1));
@@ -63,7 +64,7 @@ CALL YP_spRowsGrid('YPWFE', N'Công nhân: In flexo', 0, 'ProdLineID:10,ProdLine
 CALL YP_spRowsGrid('YPWME', N'Công nhân: In màng', 0, 'ProdLineID:10,ProdLineName1,MachineID,EmpID:10,EmpName,KindID:6,StepID,SalaHour:1,EmpRowID,RowID,MRowID');
 CALL YP_spRowsGrid('YPWRE', N'Công nhân: Tạo hạt', 0, 'ProdLineID:10,ProdLineName1,MachineID,EmpID:10,EmpName,KindID:6,StepID,SalaHour:1,EmpRowID,RowID,MRowID');
 -- The daily reports with up to four workers on each line.
-CALL YP_spRowsGrid('YPWW', N'Báo cáo sản xuất: Dệt', 0, 'MachineID,MachineName1,ItemID,ItemName1,UMID1,UMID2,QtyUM1IV:1,QtyUM2IV:1,AdjQty1:1,AdjQty2:1,SalaQty1:0:2,SalaQty2:0:2,Emp1ID:10,Emp1Name,Kind1ID:6,Step1ID:10,Emp2ID:10,Emp2Name,Kind2ID:6,Step2ID:10,Emp3ID:10,Emp3Name,Kind3ID:6,Step3ID:10,Emp4ID:10,Emp4Name,Kind4ID:6,Step4ID:10,Remark:4,RowID,MRowID');
+CALL YP_spRowsGrid('YPWW', N'Báo cáo sản xuất: Dệt', 0, 'MachineID,MachineName1,ItemID,ItemName1,UMID1,UMID2,QtyUM1SS:1,QtyUM2SS:1,QtyUM1EB:1,QtyUM2EB:1,AdjQty1:1,AdjQty2:1,SalaQty1:0:2,SalaQty2:0:2,Emp1ID:10,Emp1Name,Kind1ID:6,Step1ID:10,Emp2ID:10,Emp2Name,Kind2ID:6,Step2ID:10,Emp3ID:10,Emp3Name,Kind3ID:6,Step3ID:10,Emp4ID:10,Emp4Name,Kind4ID:6,Step4ID:10,Remark:4,RowID,MRowID');
 CALL YP_spRowsGrid('YPSW', N'Báo cáo sản xuất: Cắt', 0, 'MachineID,MachineName1,ItemID,ItemName1,UMID1,UMID2,QtyUM1IV:1,QtyUM2IV:1,AdjQty1:1,AdjQty2:1,SalaQty1:0:2,SalaQty2:0:2,Emp1ID:10,Emp1Name,Kind1ID:6,Step1ID:10,Emp2ID:10,Emp2Name,Kind2ID:6,Step2ID:10,Emp3ID:10,Emp3Name,Kind3ID:6,Step3ID:10,Emp4ID:10,Emp4Name,Kind4ID:6,Step4ID:10,Remark:4,RowID,MRowID');
 CALL YP_spRowsGrid('YPEW', N'Báo cáo sản xuất: Hoàn tất', 0, 'MachineID,MachineName1,ItemID,ItemName1,UMID1,UMID2,QtyUM1IV:1,QtyUM2IV:1,AdjQty1:1,AdjQty2:1,SalaQty1:0:2,SalaQty2:0:2,Emp1ID:10,Emp1Name,Kind1ID:6,Step1ID:10,Emp2ID:10,Emp2Name,Kind2ID:6,Step2ID:10,Emp3ID:10,Emp3Name,Kind3ID:6,Step3ID:10,Emp4ID:10,Emp4Name,Kind4ID:6,Step4ID:10,Remark:4,RowID,MRowID');
 CALL YP_spRowsGrid('YPPW', N'Báo cáo sản xuất: Đóng gói', 0, 'MachineID,MachineName1,ItemID,ItemName1,UMID1,UMID2,QtyUM1IV:1,QtyUM2IV:1,AdjQty1:1,AdjQty2:1,SalaQty1:0:2,SalaQty2:0:2,Emp1ID:10,Emp1Name,Kind1ID:6,Step1ID:10,Emp2ID:10,Emp2Name,Kind2ID:6,Step2ID:10,Emp3ID:10,Emp3Name,Kind3ID:6,Step3ID:10,Emp4ID:10,Emp4Name,Kind4ID:6,Step4ID:10,Remark:4,RowID,MRowID');
