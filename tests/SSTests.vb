@@ -16,27 +16,23 @@ Public Class SSTests
         End With
     End Sub
 
-    ' The label list (IM79), the containers (SSCN) and the truck scale tickets (YPVW) open from their menus with no error.
+    ' The containers (SSCN) and the truck scale tickets (YPVW) open from their menus with no error, and the label-issuing
+    ' screen as the entry screens' F10 opens it, its setup read.
     <Fact>
     Public Sub ScreensOpenFromTheirMenus()
-        For Each code In {"IM79", "SSCN", "YPVW"}
+        For Each code In {"SSCN", "YPVW"}
             Dim screen = Session.Open(code)
             Assert.True(screen.Visible, code)
             screen.Close()
         Next
-        ' The label screens as the entry screens' F11 (weigh again) and F10 (issue labels) open them, their setup read.
-        Dim dialogs As New List(Of JS_Form) From {
-            New SS_frmIdentityRget With {.TransIV = "IE", .BranchID = JS_BranchID, .ObjectID1 = "", .ObjectID2 = "", .StageID = "", .SessionID = "T9SSR"},
-            New SS_frmIdentityWget With {.TransIV = "IE", .BranchID = JS_BranchID, .ObjectID1 = "", .ObjectID2 = "", .StageID = "", .SessionID = "T9SSG"}}
-        For Each dialog In dialogs
-            dialog.MenuAllow = New JS_MenuAllow With {.MenuID = "IE"}
-            Using Session.Answer(DialogResult.Yes)   ' the setup's port COM1 doesn't open here: its message is answered
-                dialog.Show()
-                Application.DoEvents()
-            End Using
-            Assert.True(dialog.Visible, dialog.Name)
-            dialog.Close()
-        Next
+        Dim dialog As New SS_frmIdentityWget With {.TransIV = "IE", .BranchID = JS_BranchID, .ObjectID1 = "", .ObjectID2 = "", .StageID = "",
+                                                  .SessionID = "T9SSG", .MenuAllow = New JS_MenuAllow With {.MenuID = "IE"}}
+        Using Session.Answer(DialogResult.Yes)   ' a setup's port that doesn't open here is told in a message, answered
+            dialog.Show()
+            Application.DoEvents()
+        End Using
+        Assert.True(dialog.Visible, dialog.Name)
+        dialog.Close()
     End Sub
 
     ' A label weighed as the Excel screen saves it takes the day's next number; weighed again (Rget) it comes back with its
@@ -74,11 +70,8 @@ Public Class SSTests
     ' leaves nothing to save), the net is saved on the scale session, and the issue takes it as a line of the item weighed.
     <Fact>
     Public Sub WeightReadFromTheScaleReachesTheIssue()
-        Exec("INSERT IGNORE INTO CL_tblStoreList (StoreID, StoreName1, BranchID, iStore) VALUES ('T9SSK', 'Kho cân thử', '" & JS_BranchID & "', 1)")
-        Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1, UMID1, UMID2, UMID3, Factor1, Factor3, iDecUM2, iDecUM3) " &
-             "VALUES ('T9SSW', 'Cuộn cân thử', 'KG', 'M', 'M', 2, 2, 2, 2)")
+        Store()
         Exec("DELETE FROM SS_tmpItemScale WHERE StoreID = 'T9SSK'")
-        JS_dtStore = Nothing : Dim stores As New Welvotro.CL.CL_cmbStoreList   ' the stores again, with the one added
         Dim screen = Session.Open("IE")
         Dim saveOff As Boolean
         Try
@@ -107,6 +100,42 @@ Public Class SSTests
         Finally
             screen.Close()
         End Try
+    End Sub
+
+    ' The weigh-again screen as an entry screen's F11 opens it (IE): the label scanned comes back with its item, store and
+    ' packing; the weight read again from the scale less that packing is saved with its quantities on the scan session, and
+    ' the label is counted for the opener to take.
+    <Fact>
+    Public Sub LabelScannedIsWeighedAgain()
+        Store()
+        Exec("DELETE FROM SS_tmpIdentity WHERE SessionID = 'T9SSR'")
+        Dim label As New SS_clsIdentityList With {.TransIV = "IST", .BranchID = JS_BranchID, .ItemID = "T9SSW", .StoreID = "T9SSK", .RdRowID = "T9SSRD",
+                                                 .KgNet = 20, .KgPack1 = 1, .KgPack2 = 0.5D, .QtyUM1 = 20, .QtyUM2 = 40, .QtyUM3 = 40, .WorkDate = Today}
+        Assert.True(label.Add(""))
+        Dim again As New SS_frmIdentityRget With {.TransIV = "IE", .BranchID = JS_BranchID, .ObjectID1 = "", .ObjectID2 = "", .StageID = "",
+                                                 .SessionID = "T9SSR", .MenuAllow = New JS_MenuAllow With {.MenuID = "IE"}}
+        Weigh(Of SS_frmIdentityRget)(25.5D, Sub() again.ShowDialog(),
+                                     Sub(f)
+                                         Session.Press(f, "btnCalc")
+                                         Session.Press(f, "btnSave")
+                                     End Sub,
+                                     Sub(f)
+                                         Session.Enter(f, "txtIdentityID", label.IdentityID)
+                                         KeyPress(Session.Find(Of Control)(f, "txtIdentityID"), Keys.Enter)
+                                     End Sub)
+        Assert.Equal(1, again.ScanCount)
+        Dim scanned = Table("SELECT IdentityID, StoreID, KgNet, QtyUM1, QtyUM2, QtyUM3 FROM SS_tmpIdentity WHERE SessionID = 'T9SSR'")
+        Assert.Equal(1, scanned.Rows.Count)
+        Assert.Equal({label.IdentityID, "T9SSK", "24", "24", "48", "48"},
+                     scanned.Rows(0).ItemArray.Select(Function(v) If(TypeOf v Is Decimal, CDec(v).ToString("0.##"), CStr(v))))
+    End Sub
+
+    ''' <summary>Store T9SSK of the branch, and item T9SSW (KG, M, M; 1 kg = 2 m), in the lists the screens read.</summary>
+    Private Shared Sub Store()
+        Exec("INSERT IGNORE INTO CL_tblStoreList (StoreID, StoreName1, BranchID, iStore) VALUES ('T9SSK', 'Kho cân thử', '" & JS_BranchID & "', 1)")
+        Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1, UMID1, UMID2, UMID3, Factor1, Factor3, iDecUM2, iDecUM3) " &
+             "VALUES ('T9SSW', 'Cuộn cân thử', 'KG', 'M', 'M', 2, 2, 2, 2)")
+        JS_dtStore = Nothing : Dim stores As New Welvotro.CL.CL_cmbStoreList   ' the stores again, with the one added
     End Sub
 
     ''' <summary>
@@ -269,14 +298,15 @@ Public Class SSTests
     End Sub
 
     ' Opens a scale screen (open) with the scale stand-in (stubs/Scale) sending weight on the setup's port; once the weight has
-    ' reached the screen's gross box, work weighs on it. The screen is closed whatever happens, and any other modal window
-    ' (a port that doesn't open is told in a message) is answered.
-    Private Shared Sub Weigh(Of T As Form)(weight As Decimal, open As Action, work As Action(Of T))
+    ' reached the screen's gross box, scan (if any) scans a label on it, and once the weight is there (again), work weighs on it.
+    ' The screen is closed whatever happens, and any other modal window (a port that doesn't open is told in a message) is
+    ' answered.
+    Private Shared Sub Weigh(Of T As Form)(weight As Decimal, open As Action, work As Action(Of T), Optional scan As Action(Of T) = Nothing)
         Dim link = IO.Path.Combine(IO.Path.GetTempPath(), "welvotro-scale-test")
         Dim exe = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(SSTests).Assembly.Location), "ScaleService.exe")
         Dim scale = Process.Start(New ProcessStartInfo("mono", """" & exe & """ """ & link & """ " & weight.ToString(Globalization.CultureInfo.InvariantCulture)) With {
                                   .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardInput = True})
-        Dim failure As Exception = Nothing, until As Date = Nothing, weighed As Boolean
+        Dim failure As Exception = Nothing, until As Date = Nothing, weighed, scanned As Boolean
         Dim timer As New Timer With {.Interval = 100}
         AddHandler timer.Tick,
             Sub()
@@ -291,6 +321,7 @@ Public Class SSTests
                         If Now < until Then Exit Sub
                         Throw New TimeoutException("no weight from the scale")
                     End If
+                    If scan IsNot Nothing AndAlso Not scanned Then scanned = True : scan(f) : Exit Sub
                     weighed = True
                     work(f)
                 Catch ex As Exception

@@ -50,13 +50,15 @@ CREATE TABLE SS_tblWeaveSave (
 
 DELIMITER //
 
--- Labels to weigh again (return, re-weigh): the label asked for, with its item's units.
+-- Labels to weigh again (return, re-weigh): the label asked for, with its item's units and factors (no cap on the quantity).
 CREATE PROCEDURE SS_spIdentityList_Rget(IN TransIV VARCHAR(10), IN ObjectID1 VARCHAR(50), IN ObjectID2 VARCHAR(50), IN StageID VARCHAR(50),
     IN IdentityID VARCHAR(20))
 BEGIN
     SELECT v.*, v.RdRowID AS EntryID, IFNULL(v.WorkDate, DATE(v.CreatedDate)) AS EntryDate, '' AS Memo1,
-           CONCAT(v.IdentityID, ' ', v.ItemName1) AS CellHint
-      FROM SS_vwIdentityList v
+           CONCAT(v.IdentityID, ' ', v.ItemName1) AS CellHint, IFNULL(i.Factor1, 0) AS Factor1, IFNULL(i.Factor3, 0) AS Factor3,
+           CAST(IFNULL(i.iDecUM1, 0) AS INT) AS iDecUM1, CAST(IFNULL(i.iDecUM2, 0) AS INT) AS iDecUM2, CAST(IFNULL(i.iDecUM3, 0) AS INT) AS iDecUM3,
+           CAST(0 AS DECIMAL(18,4)) AS QtyUM1MX, CAST(0 AS DECIMAL(18,4)) AS QtyUM1SS
+      FROM SS_vwIdentityList v LEFT JOIN CL_tblItemList i ON i.ItemID = v.ItemID
      WHERE v.IdentityID = IFNULL(IdentityID, '')
         OR (IFNULL(IdentityID, '') = '' AND v.TransID = IFNULL(TransIV, '')
             AND (IFNULL(ObjectID1, '') = '' OR v.ObjectID IN (ObjectID1, IFNULL(ObjectID2, ''))));
