@@ -16,8 +16,7 @@ Public Class SSTests
         End With
     End Sub
 
-    ' The containers (SSCN) and the truck scale tickets (YPVW) open from their menus with no error, and the label-issuing
-    ' screen as the entry screens' F10 opens it, its setup read.
+    ' The containers (SSCN) and the truck scale tickets (YPVW) open from their menus with no error.
     <Fact>
     Public Sub ScreensOpenFromTheirMenus()
         For Each code In {"SSCN", "YPVW"}
@@ -25,14 +24,6 @@ Public Class SSTests
             Assert.True(screen.Visible, code)
             screen.Close()
         Next
-        Dim dialog As New SS_frmIdentityWget With {.TransIV = "IE", .BranchID = JS_BranchID, .ObjectID1 = "", .ObjectID2 = "", .StageID = "",
-                                                  .SessionID = "T9SSG", .MenuAllow = New JS_MenuAllow With {.MenuID = "IE"}}
-        Using Session.Answer(DialogResult.Yes)   ' a setup's port that doesn't open here is told in a message, answered
-            dialog.Show()
-            Application.DoEvents()
-        End Using
-        Assert.True(dialog.Visible, dialog.Name)
-        dialog.Close()
     End Sub
 
     ' A label weighed as the Excel screen saves it takes the day's next number; weighed again (Rget) it comes back with its
@@ -100,6 +91,39 @@ Public Class SSTests
         Finally
             screen.Close()
         End Try
+    End Sub
+
+    ' The label-issuing screen as an entry screen's F10 opens it (OF): the item picked among the entry's, weighed on the scale
+    ' less its packing, is issued as a label of the entry (Add: saved, and the screen ready for the next), listed among the
+    ' session's scans and counted for the opener to take.
+    <Fact>
+    Public Sub LabelIsWeighedAndIssued()
+        Store()
+        Exec("DELETE FROM SS_tblIdentityList WHERE RdRowID = 'T9SSE1'")
+        Dim issue As New SS_frmIdentityWget With {.TransIV = "OF", .BranchID = JS_BranchID, .ObjectID1 = "", .ObjectID2 = "", .StageID = "",
+                                                 .SessionID = "T9SSG", .MenuAllow = New JS_MenuAllow With {.MenuID = "OF"}}
+        Dim listed As Object = Nothing
+        Weigh(Of SS_frmIdentityWget)(25.5D, Sub() issue.ShowDialog(),
+                                     Sub(f)
+                                         Session.Enter(f, "cmbStoreID", "T9SSK")
+                                         Session.Enter(f, "nudQuantitative", 250D)
+                                         Session.Enter(f, "nudKgPack1", 0.5D)
+                                         Session.Press(f, "btnCalc")
+                                         Session.Press(f, "btnAdd")
+                                         listed = Session.Find(Of GridView)(f, "dgvScan").GetRowCellValue(0, "IdentityID")
+                                     End Sub,
+                                     Sub(f)
+                                         Session.Enter(f, "txtEntryID", "T9SSE1")
+                                         KeyPress(Session.Find(Of Control)(f, "txtEntryID"), Keys.Enter)
+                                         Dim items = Session.Find(Of GridView)(f, "dgvItem")
+                                         items.FocusedRowHandle = Enumerable.Range(0, items.RowCount).Single(Function(r) "T9SSW".Equals(items.GetRowCellValue(r, "ItemID")))
+                                         Click(items, items.FocusedRowHandle, "ItemID", 1)
+                                     End Sub)
+        Assert.Equal(1, issue.ScanCount)
+        Dim label = Table("SELECT IdentityID, TransID, ItemID, StoreID, KgNet, QtyUM1, QtyUM2, QtyUM3 FROM SS_tblIdentityList WHERE RdRowID = 'T9SSE1'")
+        Assert.Equal(1, label.Rows.Count)
+        Assert.Equal({CStr(listed), "OF", "T9SSW", "T9SSK", "25", "25", "50", "50"},
+                     label.Rows(0).ItemArray.Select(Function(v) If(TypeOf v Is Decimal, CDec(v).ToString("0.##"), CStr(v))))
     End Sub
 
     ' The weigh-again screen as an entry screen's F11 opens it (IE): the label scanned comes back with its item, store and
@@ -174,7 +198,7 @@ Public Class SSTests
         Dim screen = DailyReport("YPWW", "T9SSW")
         Try
             Dim lines = Session.Find(Of GridView)(screen, "dgbItem")
-            Weigh(Of SS_frmScaleWeave)(25.5D, Sub() DoubleClick(lines, 0, "QtyUM1EB"),
+            Weigh(Of SS_frmScaleWeave)(25.5D, Sub() Click(lines, 0, "QtyUM1EB"),
                                        Sub(f)
                                            Session.Enter(f, "nudRollCount", 2D)
                                            Session.Enter(f, "nudKgPack2", 0.5D)
@@ -186,7 +210,7 @@ Public Class SSTests
             lines = Session.Find(Of GridView)(screen, "dgbItem")
             Assert.Equal({50D, 100D, 50D, 100D}, {"QtyUM1EB", "QtyUM2EB", "SalaQty1", "SalaQty2"}.Select(Function(c) CDec(lines.GetRowCellValue(0, c))))
             Dim rolls As Decimal
-            Weigh(Of SS_frmScaleWeave)(25.5D, Sub() DoubleClick(lines, 0, "QtyUM1EB"), Sub(f) rolls = Session.Find(Of JS_CalcEdit)(f, "nudRollCount").Value)
+            Weigh(Of SS_frmScaleWeave)(25.5D, Sub() Click(lines, 0, "QtyUM1EB"), Sub(f) rolls = Session.Find(Of JS_CalcEdit)(f, "nudRollCount").Value)
             Assert.Equal(2D, rolls)
         Finally
             screen.Close()
@@ -202,7 +226,7 @@ Public Class SSTests
         Dim screen = DailyReport("YPPW", "06T9SS")
         Dim refused As Boolean
         Try
-            Weigh(Of SS_frmScalePackage)(25.4D, Sub() DoubleClick(Session.Find(Of GridView)(screen, "dgbItem"), 0, "ItemID"),
+            Weigh(Of SS_frmScalePackage)(25.4D, Sub() Click(Session.Find(Of GridView)(screen, "dgbItem"), 0, "ItemID"),
                                          Sub(f)
                                              Session.Enter(f, "slkEmp1ID", "T9SE1")
                                              Session.Enter(f, "nudQuantitative", 250D)
@@ -231,7 +255,7 @@ Public Class SSTests
         Exec("DELETE FROM SS_tblIdentityList WHERE MachineID = 'T9SMAC' AND TransID = 'YPE'")
         Dim screen = DailyReport("YPEW", "T9SSW")
         Try
-            Weigh(Of SS_frmScaleEnded)(25.4D, Sub() DoubleClick(Session.Find(Of GridView)(screen, "dgbItem"), 0, "ItemID"),
+            Weigh(Of SS_frmScaleEnded)(25.4D, Sub() Click(Session.Find(Of GridView)(screen, "dgbItem"), 0, "ItemID"),
                                        Sub(f)
                                            Session.Enter(f, "slkEmp1ID", "T9SE1")
                                            Session.Enter(f, "nudQuantitative", 250D)
@@ -342,9 +366,9 @@ Public Class SSTests
         Assert.True(weighed, GetType(T).Name & " didn't open")
     End Sub
 
-    Private Shared Sub DoubleClick(lines As GridView, row As Integer, column As String)
+    Private Shared Sub Click(lines As GridView, row As Integer, column As String, Optional clicks As Integer = 2)
         GetType(GridView).GetMethod("OnRowCellClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).
-            Invoke(lines, {row, lines.Columns(column), MouseButtons.Left, 2, Point.Empty})
+            Invoke(lines, {row, lines.Columns(column), MouseButtons.Left, clicks, Point.Empty})
     End Sub
 
     Private Shared Sub KeyPress(ctl As Control, key As Keys)

@@ -89,7 +89,8 @@ BEGIN
     SELECT v.* FROM SS_vwIdentityList v WHERE v.IdentityID = IdentityID;
 END //
 
--- A weighed label: an empty IdentityID takes the next number of the day (yymmdd + 5 digits); the number comes back.
+-- A weighed label: an empty IdentityID takes the next number of the day (yymmdd + 5 digits); the number comes back. With no
+-- ItemID, the item is the first part of ViewI3ID (item|color|size).
 CREATE PROCEDURE SS_spIdentityList_Add(IN TransID VARCHAR(10), IN BranchID VARCHAR(10), IN ObjectID VARCHAR(50), IN MachineID VARCHAR(50),
     IN MachineID2 VARCHAR(50), IN Emp1RowID VARCHAR(20), IN Emp2RowID VARCHAR(20), IN Emp3RowID VARCHAR(20), IN Emp4RowID VARCHAR(20),
     IN StoreID VARCHAR(50), IN LocalID VARCHAR(50), IN ViewI3ID VARCHAR(50), IN ItemID VARCHAR(50), IN AbcID VARCHAR(50),
@@ -108,7 +109,8 @@ BEGIN
        SET l.TransID = IFNULL(TransID, ''), l.BranchID = IFNULL(BranchID, ''), l.ObjectID = IFNULL(ObjectID, ''),
            l.MachineID = IFNULL(MachineID, ''), l.MachineID2 = IFNULL(MachineID2, ''), l.Emp1RowID = IFNULL(Emp1RowID, ''),
            l.Emp2RowID = IFNULL(Emp2RowID, ''), l.Emp3RowID = IFNULL(Emp3RowID, ''), l.Emp4RowID = IFNULL(Emp4RowID, ''),
-           l.StoreID = IFNULL(StoreID, ''), l.LocalID = IFNULL(LocalID, ''), l.ViewI3ID = IFNULL(ViewI3ID, ''), l.ItemID = IFNULL(ItemID, ''),
+           l.StoreID = IFNULL(StoreID, ''), l.LocalID = IFNULL(LocalID, ''), l.ViewI3ID = IFNULL(ViewI3ID, ''),
+           l.ItemID = IFNULL(NULLIF(ItemID, ''), SUBSTRING_INDEX(IFNULL(ViewI3ID, ''), '|', 1)),
            l.AbcID = IFNULL(AbcID, ''), l.Quantitative = IFNULL(Quantitative, 0), l.KgPack1 = IFNULL(KgPack1, 0), l.KgPack2 = IFNULL(KgPack2, 0),
            l.KgNet = IFNULL(KgNet, 0), l.QtyUM1 = IFNULL(QtyUM1, 0), l.QtyUM2 = IFNULL(QtyUM2, 0), l.QtyUM3 = IFNULL(QtyUM3, 0),
            l.Mistakes = IFNULL(Mistakes, 0), l.PalletKg = IFNULL(PalletKg, 0), l.ContNo = IFNULL(ContNo, ''), l.SORowID = IFNULL(SORowID, ''),

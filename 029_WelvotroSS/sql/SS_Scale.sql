@@ -68,8 +68,8 @@ END //
 CREATE PROCEDURE SS_spIdentityList_Wget(IN TransIV VARCHAR(10), IN OrderID VARCHAR(20), IN ObjectID1 VARCHAR(50), IN ObjectID2 VARCHAR(50),
     IN StageID VARCHAR(50), IN EntryID VARCHAR(20), IN IsScrap BOOLEAN)
 BEGIN
-    SELECT b.BranchID, IFNULL(NULLIF(EntryID, ''), IFNULL(OrderID, '')) AS RdRowID, IFNULL(TransIV, '') AS TransID,
-           IFNULL((SELECT MIN(s.StoreID) FROM CL_tblStoreList s), '') AS StoreID, '' AS LocalID, '' AS ViewI3ID,
+    SELECT b.BranchID, IFNULL(NULLIF(EntryID, ''), IFNULL(OrderID, '')) AS RdRowID, IFNULL(TransIV, '') AS TransID, IFNULL(OrderID, '') AS SOMRowID,
+           IFNULL((SELECT MIN(s.StoreID) FROM CL_tblStoreList s), '') AS StoreID, '' AS LocalID, CONCAT(i.ItemID, '||') AS ViewI3ID,
            i.ItemID, i.ItemName1, i.UMID1, i.UMID2, i.UMID3, i.IsAbc, i.iDecUM1, i.iDecUM2, i.iDecUM3, i.Factor1, i.Factor3,
            0 AS Factor2M, 0 AS Factor3M, 0 AS FactorQ, 0 AS QtyUM1MX,
            IFNULL((SELECT SUM(l.QtyUM1) FROM SS_tblIdentityList l WHERE l.ItemID = i.ItemID AND l.BranchID = b.BranchID
