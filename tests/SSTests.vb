@@ -1,8 +1,8 @@
 Imports DevExpress.XtraGrid.Views.Grid
 Imports Welvotro.SS
 
-' SS's identity labels, containers and truck scale, opened from IM's and YP's menus, and the labels that its scale screens
-' issue and weigh again.
+' SS's identity labels, containers and truck scale, opened from IM's and YP's menus; its scale screens, opened from the entry
+' screens' F10/F11/F12 and YP's daily reports, weighing with the scale stand-in (stubs/Scale) and saving what they weigh.
 <Collection("Program")>
 Public Class SSTests
     Private Const Item = "T9SSI"
