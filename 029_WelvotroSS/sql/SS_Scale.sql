@@ -50,13 +50,15 @@ CREATE TABLE SS_tblWeaveSave (
 
 DELIMITER //
 
--- Labels to weigh again (return, re-weigh): the label asked for, with its item's units.
+-- Labels to weigh again (return, re-weigh): the label asked for, with its item's units and factors (no cap on the quantity).
 CREATE PROCEDURE SS_spIdentityList_Rget(IN TransIV VARCHAR(10), IN ObjectID1 VARCHAR(50), IN ObjectID2 VARCHAR(50), IN StageID VARCHAR(50),
     IN IdentityID VARCHAR(20))
 BEGIN
     SELECT v.*, v.RdRowID AS EntryID, IFNULL(v.WorkDate, DATE(v.CreatedDate)) AS EntryDate, '' AS Memo1,
-           CONCAT(v.IdentityID, ' ', v.ItemName1) AS CellHint
-      FROM SS_vwIdentityList v
+           CONCAT(v.IdentityID, ' ', v.ItemName1) AS CellHint, IFNULL(i.Factor1, 0) AS Factor1, IFNULL(i.Factor3, 0) AS Factor3,
+           CAST(IFNULL(i.iDecUM1, 0) AS INT) AS iDecUM1, CAST(IFNULL(i.iDecUM2, 0) AS INT) AS iDecUM2, CAST(IFNULL(i.iDecUM3, 0) AS INT) AS iDecUM3,
+           CAST(0 AS DECIMAL(18,4)) AS QtyUM1MX, CAST(0 AS DECIMAL(18,4)) AS QtyUM1SS
+      FROM SS_vwIdentityList v LEFT JOIN CL_tblItemList i ON i.ItemID = v.ItemID
      WHERE v.IdentityID = IFNULL(IdentityID, '')
         OR (IFNULL(IdentityID, '') = '' AND v.TransID = IFNULL(TransIV, '')
             AND (IFNULL(ObjectID1, '') = '' OR v.ObjectID IN (ObjectID1, IFNULL(ObjectID2, ''))));
@@ -66,8 +68,8 @@ END //
 CREATE PROCEDURE SS_spIdentityList_Wget(IN TransIV VARCHAR(10), IN OrderID VARCHAR(20), IN ObjectID1 VARCHAR(50), IN ObjectID2 VARCHAR(50),
     IN StageID VARCHAR(50), IN EntryID VARCHAR(20), IN IsScrap BOOLEAN)
 BEGIN
-    SELECT b.BranchID, IFNULL(NULLIF(EntryID, ''), IFNULL(OrderID, '')) AS RdRowID, IFNULL(TransIV, '') AS TransID,
-           IFNULL((SELECT MIN(s.StoreID) FROM CL_tblStoreList s), '') AS StoreID, '' AS LocalID, '' AS ViewI3ID,
+    SELECT b.BranchID, IFNULL(NULLIF(EntryID, ''), IFNULL(OrderID, '')) AS RdRowID, IFNULL(TransIV, '') AS TransID, IFNULL(OrderID, '') AS SOMRowID,
+           IFNULL((SELECT MIN(s.StoreID) FROM CL_tblStoreList s), '') AS StoreID, '' AS LocalID, CONCAT(i.ItemID, '||') AS ViewI3ID,
            i.ItemID, i.ItemName1, i.UMID1, i.UMID2, i.UMID3, i.IsAbc, i.iDecUM1, i.iDecUM2, i.iDecUM3, i.Factor1, i.Factor3,
            0 AS Factor2M, 0 AS Factor3M, 0 AS FactorQ, 0 AS QtyUM1MX,
            IFNULL((SELECT SUM(l.QtyUM1) FROM SS_tblIdentityList l WHERE l.ItemID = i.ItemID AND l.BranchID = b.BranchID
@@ -108,7 +110,8 @@ BEGIN
       FROM SS_tmpItemScale t LEFT JOIN CL_tblItemList i ON i.ItemID = SUBSTRING_INDEX(t.ViewI3ID, '|', 1) WHERE t.SessionID = IFNULL(SessionID, '') ORDER BY t.RowNo DESC;
 END //
 
--- A roll weighed on its weaving line: saved again it replaces the row.
+-- A roll weighed on its weaving line: saved again it replaces the row; the line of the weaving report (YP_tblDailyWork) takes
+-- its workers, end-of-shift quantities, wage quantities and roll count.
 CREATE PROCEDURE SS_spWeaveSave_Save(IN RowID VARCHAR(20), IN MRowID VARCHAR(20), IN MachineID VARCHAR(50), IN Emp1RowID VARCHAR(20),
     IN Emp2RowID VARCHAR(20), IN Emp3RowID VARCHAR(20), IN Emp4RowID VARCHAR(20), IN ViewI3ID VARCHAR(50), IN ShiftSub VARCHAR(10),
     IN KgPack1 DECIMAL(18,4), IN KgPack2 DECIMAL(18,4), IN KgNet DECIMAL(18,4), IN QtyUM1EB DECIMAL(18,4), IN QtyUM2EB DECIMAL(18,4),
@@ -121,6 +124,11 @@ BEGIN
             IFNULL(Emp4RowID, ''), IFNULL(ViewI3ID, ''), IFNULL(ShiftSub, ''), IFNULL(KgPack1, 0), IFNULL(KgPack2, 0), IFNULL(KgNet, 0),
             IFNULL(QtyUM1EB, 0), IFNULL(QtyUM2EB, 0), IFNULL(QtyUM3EB, 0), IFNULL(SalaQty1, 0), IFNULL(SalaQty2, 0), IFNULL(RollCount, 0),
             IFNULL(IsPaused, 0), IFNULL(CreatorID, ''));
+    UPDATE YP_tblDailyWork w
+       SET w.EmpRow1ID = IFNULL(Emp1RowID, ''), w.EmpRow2ID = IFNULL(Emp2RowID, ''), w.EmpRow3ID = IFNULL(Emp3RowID, ''),
+           w.EmpRow4ID = IFNULL(Emp4RowID, ''), w.QtyUM1EB = IFNULL(QtyUM1EB, 0), w.QtyUM2EB = IFNULL(QtyUM2EB, 0),
+           w.SalaQty1 = IFNULL(SalaQty1, 0), w.SalaQty2 = IFNULL(SalaQty2, 0), w.RollCount = IFNULL(RollCount, 0)
+     WHERE w.RowID = RowID;
 END //
 
 -- The day's labels of a shift, one row a machine, order and item, with their totals.
