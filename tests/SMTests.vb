@@ -297,9 +297,9 @@ Public Class SMTests
         Proc("SM_spDeliveryTmp_Save", paras.ToArray())
     End Sub
 
-    Private Shared Function SaveNote(session As String, id As String) As String
-        Return CStr(Proc("SM_spDelivery_Save", "MRowID", id, "DocumentID", "T7SI-1", "DocumentDate", Today, "EntryTime", Now, "Memo1", "T7 phiếu bán", "Memo2", "",
-                         "ObjectID", Customer, "BranchID", JS_BranchID, "TransID", "SI", "OrglID", "VND", "OrglRate", 1D, "iData", 1, "iApp", 3, "DebtDate", Today,
+    Private Shared Function SaveNote(session As String, id As String, Optional trans As String = "SI") As String
+        Return CStr(Proc("SM_spDelivery_Save", "MRowID", id, "DocumentID", "T7" & trans & "-1", "DocumentDate", Today, "EntryTime", Now, "Memo1", "T7 phiếu bán", "Memo2", "",
+                         "ObjectID", Customer, "BranchID", JS_BranchID, "TransID", trans, "OrglID", "VND", "OrglRate", 1D, "iData", 1, "iApp", 3, "DebtDate", Today,
                          "DebtObjID", Customer, "DebtAcctID", "", "PaymentID", Pay, "StaffID", Staff, "DeliverID", "", "VatAcctID", "", "CostAcctID", "", "ProjID", "",
                          "JobID", "", "CostID", "", "IsST", False, "IsNoneVat", False, "IsVatCost", False, "DebtID", "", "CreatorID", JS_LoginID, "iSave", 2,
                          "FixedID", "", "LenNo", 4, "IsFront", False, "IsAutoID", False, "SessionID", session).Rows(0)("MRowID"))
@@ -462,5 +462,23 @@ Public Class SMTests
         Print(reopened, "FRSMSQ101")
         Assert.Equal({Item & " 4"}, Rows("SELECT CONCAT(ItemID, ' ', ROUND(QtyUM)) FROM `z" & JS_OutputName & "_SM_tmpQuote`"))
         Assert.Equal("SQ1", reopened.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single().ParaFR.ReportID)
+    End Sub
+
+    ' The sales by salesman (SM41) show in the grid, for the customer typed, the salesman's note of the day less his return.
+    <Fact>
+    Public Sub Report41_ShowsTheSalesmansNotesLessHisReturns()
+        Clear()
+        Stage("T7S41", Item, 4D, 100D)
+        SaveNote("T7S41", "")
+        Stage("T7S42", Item, 1D, 100D)
+        SaveNote("T7S42", "", "ST")
+        Dim screen = Session.Open("SM41")
+        Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date1 = Today
+        Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date2 = Today
+        Session.Find(Of Welvotro.AP.AP_ucPrintListed)(screen, "AP_ObjListed1").Text = Customer
+        Session.Press(screen, "btnGrid")
+        Dim rows = Session.Find(Of GridView)(screen, "dgbGrid")
+        Assert.Equal({Staff & " 3 300"}, Enumerable.Range(0, rows.RowCount).Select(Function(i) rows.GetRowCellValue(i, "StaffID") & " " &
+            CDec(rows.GetRowCellValue(i, "QtyUM1")).ToString("0.##") & " " & CDec(rows.GetRowCellValue(i, "BaseAmt")).ToString("0.##")).ToArray())
     End Sub
 End Class

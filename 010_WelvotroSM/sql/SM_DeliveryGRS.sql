@@ -39,3 +39,29 @@ BEGIN
 END //
 
 DELIMITER ;
+
+-- The labels scanned under SessionID (SS_frmIdentityRget: SS_tmpIdentity) as a note's or return's new lines (TransIV SI or ST): a line
+-- a label, its item, store, place and weighed quantities in the base unit, priced as on the order line the label was made for.
+DELIMITER //
+
+CREATE PROCEDURE SM_spDeliveryItem_GSS(IN SessionID VARCHAR(20), IN TransIV VARCHAR(10))
+BEGIN
+    SELECT LEFT(REPLACE(UUID(), '-', ''), 20) AS RowID, '' AS MRowID, IFNULL(s.MRowID, t.SOmRowID) AS SOMRowID, l.SORowID AS SODRowID,
+           IFNULL(s.OrderID, '') AS SOID, '' AS RSID, '' AS IRSRowID, '' AS SIMRowID, l.ItemID, IFNULL(c.ItemName1, '') AS ItemName1,
+           IFNULL(c.ItemName1, '') AS CellHint, IFNULL(c.iItem, 0) AS iItem, '' AS ColorID, '' AS SizeID, t.AbcID, '' AS LotID,
+           IFNULL(c.UMID1, '') AS UMID, IFNULL(c.UMID1, '') AS UMID1, IFNULL(c.UMID2, '') AS UMID2, IFNULL(c.UMID3, '') AS UMID3,
+           IFNULL(c.Factor, 1) AS Factor, IFNULL(c.Factor1, 1) AS Factor1, IFNULL(c.Factor3, 1) AS Factor3, t.QtyUM1 AS QtyUM, t.QtyUM1,
+           t.QtyUM2, t.QtyUM3, IFNULL(o.UnitUM, 0) AS UnitUM, ROUND(IFNULL(o.UnitUM, 0) * t.QtyUM1, 2) AS OrglAmt,
+           ROUND(IFNULL(o.UnitUM, 0) * t.QtyUM1 * IFNULL(s.OrglRate, 1), 0) AS BaseAmt, 0 AS PercentDis, 0 AS OrglAmtDis, 0 AS BaseAmtDis,
+           ROUND(IFNULL(o.UnitUM, 0) * t.QtyUM1, 2) AS OrglAmtBefVat, ROUND(IFNULL(o.UnitUM, 0) * t.QtyUM1 * IFNULL(s.OrglRate, 1), 0) AS BaseAmtBefVat,
+           IFNULL(o.VatID, IFNULL(c.VatID2, '')) AS VatID, 0 AS OrglAmtVat, 0 AS BaseAmtVat, IF(t.StoreID = '', IFNULL(c.StoreID, ''), t.StoreID) AS StoreID,
+           t.LocalID, IF(t.IvmAcctID = '', IFNULL(c.IvmAcctID, ''), t.IvmAcctID) AS IvmAcctID, IFNULL(c.OffAcctID, '') AS OffAcctID,
+           IFNULL(c.SaleAcctID, '') AS SaleAcctID, t.IdentityID, t.RdRowID, 1 AS IsScale, '' AS Remark1, '' AS Remark2,
+           ROW_NUMBER() OVER (ORDER BY t.CreatedDate, t.IdentityID) AS iRow
+      FROM SS_tmpIdentity t JOIN SS_tblIdentityList l ON l.IdentityID = t.IdentityID LEFT JOIN CL_tblItemList c ON c.ItemID = l.ItemID
+      LEFT JOIN SM_tblOrderItem o ON o.RowID = l.SORowID LEFT JOIN SM_tblOrder s ON s.MRowID = IF(t.SOmRowID = '', o.MRowID, t.SOmRowID)
+     WHERE t.SessionID = SessionID
+     ORDER BY t.CreatedDate, t.IdentityID;
+END //
+
+DELIMITER ;

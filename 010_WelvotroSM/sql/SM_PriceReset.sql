@@ -68,3 +68,13 @@ BEGIN
 END //
 
 DELIMITER ;
+
+-- GA's recalculation of the balances (GA_frmReCalc, "Giá bán"): SM keeps no prices by period; the selling prices are read from the
+-- notes' lines and the price sheets when a report or a pricing runs, so there is nothing to write again and the step succeeds.
+DELIMITER //
+
+CREATE PROCEDURE SM_spViewPrice_Calc2(IN PeriodID1 VARCHAR(10), IN PeriodID2 VARCHAR(10))
+BEGIN
+END //
+
+DELIMITER ;

@@ -67,3 +67,78 @@ BEGIN
 END //
 
 DELIMITER ;
+
+-- The price sheets and policies (SM_prtPriceStd: SPS, SM_prtPriceRange: SPR, SM_prtPriceMatrix: SPM), the selling costs (SM_prtResultCom:
+-- SRC) and the master plans (SM_prtMaster: SM1, SM2) picked under SessionID, one row a line, in the columns their templates read
+-- (DocID, DocDate, ObjectID, ItemID, ItemName1, UMID, Qty, Price, Amount), as z<OutputName>_SM_tmp<Name>.
+DELIMITER //
+
+CREATE PROCEDURE SM_prtPriceStd(IN SessionID VARCHAR(20), IN OutputName VARCHAR(100))
+BEGIN
+    DROP TEMPORARY TABLE IF EXISTS SM_ttPrint;
+    CREATE TEMPORARY TABLE SM_ttPrint AS
+    SELECT p.MRowID, p.Memo1 AS DocID, p.Date1 AS DocDate, p.Date2, p.OrglID, '' AS ObjectID, d.ItemID, IFNULL(i.ItemName1, '') AS ItemName1,
+           d.ColorID, d.SizeID, d.UMID, 1 AS Qty, d.UnitUM AS Price, d.UnitUM AS Amount, d.Remark1
+      FROM SM_tblPriceStd p JOIN CZ_tblSelectedList s ON s.SessionID = SessionID AND s.MRowID = p.MRowID
+      JOIN SM_tblPriceStdItem d ON d.MRowID = p.MRowID LEFT JOIN CL_tblItemList i ON i.ItemID = d.ItemID
+     ORDER BY p.Date1, d.ItemID;
+    CALL SM_spPrintKeep(OutputName, 'SM_tmpPriceStd');
+END //
+
+-- Qty and Price: the lowest and the highest price of the range.
+CREATE PROCEDURE SM_prtPriceRange(IN SessionID VARCHAR(20), IN OutputName VARCHAR(100))
+BEGIN
+    DROP TEMPORARY TABLE IF EXISTS SM_ttPrint;
+    CREATE TEMPORARY TABLE SM_ttPrint AS
+    SELECT p.MRowID, p.RangeID AS DocID, p.Date1 AS DocDate, p.Date2, p.OrglID, '' AS ObjectID, d.ItemID, IFNULL(i.ItemName1, '') AS ItemName1,
+           d.ColorID, d.SizeID, d.UMID, d.UnitMin AS Qty, d.UnitMax AS Price, d.UnitMax - d.UnitMin AS Amount
+      FROM SM_tblPriceRange p JOIN CZ_tblSelectedList s ON s.SessionID = SessionID AND s.MRowID = p.MRowID
+      JOIN SM_tblPriceRangeItem d ON d.MRowID = p.MRowID LEFT JOIN CL_tblItemList i ON i.ItemID = d.ItemID
+     ORDER BY p.RangeID, d.ItemID;
+    CALL SM_spPrintKeep(OutputName, 'SM_tmpPriceRange');
+END //
+
+-- One row a line and customer of the policy (a policy with no customer: one row a line).
+CREATE PROCEDURE SM_prtPriceMatrix(IN SessionID VARCHAR(20), IN OutputName VARCHAR(100))
+BEGIN
+    DROP TEMPORARY TABLE IF EXISTS SM_ttPrint;
+    CREATE TEMPORARY TABLE SM_ttPrint AS
+    SELECT p.MRowID, p.MatrixID AS DocID, p.Date1 AS DocDate, p.Date2, p.OrglID, IFNULL(b.ObjectID, '') AS ObjectID, d.ItemID,
+           IFNULL(i.ItemName1, '') AS ItemName1, d.ColorID, d.SizeID, d.UMID, d.QtyUM AS Qty, d.UnitUM AS Price, d.QtyUM * d.UnitUM AS Amount
+      FROM SM_tblPriceMatrix p JOIN CZ_tblSelectedList s ON s.SessionID = SessionID AND s.MRowID = p.MRowID
+      JOIN SM_tblPriceMatrixItem d ON d.MRowID = p.MRowID LEFT JOIN SM_tblPriceMatrixObj b ON b.MRowID = p.MRowID
+      LEFT JOIN CL_tblItemList i ON i.ItemID = d.ItemID
+     ORDER BY p.MatrixID, b.ObjectID, d.ItemID, d.QtyUM;
+    CALL SM_spPrintKeep(OutputName, 'SM_tmpPriceMatrix');
+END //
+
+-- ObjectID: the commission's receiver; Qty, Price and Amount: the sales, the rate and the commission.
+CREATE PROCEDURE SM_prtResultCom(IN SessionID VARCHAR(20), IN OutputName VARCHAR(100))
+BEGIN
+    DROP TEMPORARY TABLE IF EXISTS SM_ttPrint;
+    CREATE TEMPORARY TABLE SM_ttPrint AS
+    SELECT r.MRowID, r.DocumentID AS DocID, r.DocumentDate AS DocDate, r.Memo1, d.ReceiverID AS ObjectID, d.ItemID, IFNULL(i.ItemName1, '') AS ItemName1,
+           IFNULL(i.UMID, '') AS UMID, d.SaleAmt AS Qty, d.SaleCom AS Price, d.ComAmt AS Amount, IFNULL(e.DocumentID, '') AS SIID
+      FROM SM_tblResultCom r JOIN CZ_tblSelectedList s ON s.SessionID = SessionID AND s.MRowID = r.MRowID
+      JOIN SM_tblResultComDetail d ON d.MRowID = r.MRowID LEFT JOIN CL_tblItemList i ON i.ItemID = d.ItemID
+      LEFT JOIN GA_tblEntry e ON e.MRowID = d.SIMRowID
+     ORDER BY r.DocumentID, d.ReceiverID, d.RowID;
+    CALL SM_spPrintKeep(OutputName, 'SM_tmpResultCom');
+END //
+
+-- The plan's lines with their orders; iReport 1 (SM1) in the item's first unit, 2 (SM2) in its packing unit (UMID3).
+CREATE PROCEDURE SM_prtMaster(IN SessionID VARCHAR(20), IN iReport TINYINT, IN OutputName VARCHAR(100))
+BEGIN
+    DROP TEMPORARY TABLE IF EXISTS SM_ttPrint;
+    CREATE TEMPORARY TABLE SM_ttPrint AS
+    SELECT m.MRowID, m.MasterID AS DocID, m.MasterDate AS DocDate, m.Memo1, IFNULL(r.ObjectID, '') AS ObjectID, IFNULL(r.OrderID, '') AS SOID,
+           IFNULL(o.ItemID, '') AS ItemID, IFNULL(i.ItemName1, '') AS ItemName1, IFNULL(IF(iReport = 2, i.UMID3, i.UMID1), '') AS UMID,
+           IF(iReport = 2, d.QtyUM3, d.QtyUM1) AS Qty, IFNULL(o.UnitUM, 0) AS Price, d.QtyUM1 * IFNULL(o.UnitUM, 0) AS Amount, d.DevDate, d.ContNo
+      FROM SM_tblMaster m JOIN CZ_tblSelectedList s ON s.SessionID = SessionID AND s.MRowID = m.MRowID
+      JOIN SM_tblMasterItem d ON d.MRowID = m.MRowID LEFT JOIN SM_tblOrderItem o ON o.RowID = d.SODRowID
+      LEFT JOIN SM_tblOrder r ON r.MRowID = d.SOMRowID LEFT JOIN CL_tblItemList i ON i.ItemID = o.ItemID
+     ORDER BY m.MasterID, d.iRow;
+    CALL SM_spPrintKeep(OutputName, 'SM_tmpMaster');
+END //
+
+DELIMITER ;

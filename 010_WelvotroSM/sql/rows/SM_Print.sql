@@ -253,3 +253,54 @@ INSERT INTO FR_tblFastReportSQL (MRowID, DataID, SQLQuery, IsPivot) VALUES
 ('FRSMSO201', 'DT1', 'SELECT * FROM [z@OutputName_SM_tmpOrder] ORDER BY OrderDate, OrderID, iRow', 1),
 ('FRSMSO301', 'DT1', 'SELECT * FROM [z@OutputName_SM_tmpOrder] ORDER BY OrderDate, OrderID, iRow', 1),
 ('FRSMSQ101', 'DT1', 'SELECT * FROM [z@OutputName_SM_tmpQuote] ORDER BY QuoteDate, QuoteID, iRow', 1);
+
+-- The templates of the price sheets and policies (SPS, SPR, SPM), the selling costs (SRC) and the master plans (SM1, SM2), one layout
+-- over SM_prtPriceStd's .. SM_prtMaster's tables (SM_Print.sql): title {T}, the headers of Qty, Price and Amount {Q}, {P}, {A}.
+SET @SM_frx = N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="{N}">
+  <Dictionary>
+    <TableDataSource Name="DT1" ReferenceName="Data.DT1" DataType="System.Int32" Enabled="true"/>
+  </Dictionary>
+  <ReportPage Name="Page1">
+    <ReportTitleBand Name="ReportTitle1" Width="718.2" Height="28.35">
+      <TextObject Name="txtTitle" Width="718.2" Height="28.35" Text="{T}" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/>
+    </ReportTitleBand>
+    <ColumnHeaderBand Name="ColumnHeader1" Top="32.35" Width="718.2" Height="18.9">
+      <TextObject Name="txtHead1" Left="0.0" Width="89.8" Height="18.9" Text="Số" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead2" Left="89.8" Width="89.8" Height="18.9" Text="Ngày" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead3" Left="179.6" Width="89.8" Height="18.9" Text="Đối tượng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead4" Left="269.3" Width="89.8" Height="18.9" Text="Mặt hàng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead5" Left="359.1" Width="89.8" Height="18.9" Text="Đvt" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead6" Left="448.9" Width="89.8" Height="18.9" Text="{Q}" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead7" Left="538.7" Width="89.8" Height="18.9" Text="{P}" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead8" Left="628.4" Width="89.8" Height="18.9" Text="{A}" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+    </ColumnHeaderBand>
+    <DataBand Name="Data1" Top="55.25" Width="718.2" Height="18.9" DataSource="DT1">
+      <TextObject Name="txtData1" Left="0.0" Width="89.8" Height="18.9" Text="[DT1.DocID]"/>
+      <TextObject Name="txtData2" Left="89.8" Width="89.8" Height="18.9" Text="[DT1.DocDate]"/>
+      <TextObject Name="txtData3" Left="179.6" Width="89.8" Height="18.9" Text="[DT1.ObjectID]"/>
+      <TextObject Name="txtData4" Left="269.3" Width="89.8" Height="18.9" Text="[DT1.ItemName1]"/>
+      <TextObject Name="txtData5" Left="359.1" Width="89.8" Height="18.9" Text="[DT1.UMID]"/>
+      <TextObject Name="txtData6" Left="448.9" Width="89.8" Height="18.9" Text="[DT1.Qty]" HorzAlign="Right"/>
+      <TextObject Name="txtData7" Left="538.7" Width="89.8" Height="18.9" Text="[DT1.Price]" HorzAlign="Right"/>
+      <TextObject Name="txtData8" Left="628.4" Width="89.8" Height="18.9" Text="[DT1.Amount]" HorzAlign="Right"/>
+    </DataBand>
+  </ReportPage>
+</Report>';
+INSERT INTO FR_tblFastReport (MRowID, ReportID, ReportName1, ReportName2, ReportTitle1, ReportTitle2, FolderName, FileName, FileSource, iRow)
+SELECT t.MRowID, t.ReportID, t.Name1, t.Name2, UPPER(t.Name1), UPPER(t.Name2), 'SM', CONCAT(t.Proc, '.frx'),
+       REPLACE(REPLACE(REPLACE(REPLACE(REPLACE(@SM_frx, '{N}', t.Proc), '{T}', UPPER(t.Name1)), '{Q}', t.Q), '{P}', t.P), '{A}', t.A), 1
+  FROM (SELECT 'FRSMSPS01' AS MRowID, 'SPS' AS ReportID, N'Bảng giá bán chuẩn' AS Name1, 'Standard prices' AS Name2, 'SM_prtPriceStd' AS Proc,
+               N'' AS Q, N'Đơn giá' AS P, N'' AS A
+        UNION ALL SELECT 'FRSMSPR01', 'SPR', N'Khung giá bán', 'Price ranges', 'SM_prtPriceRange', N'Giá thấp nhất', N'Giá cao nhất', N'Biên độ'
+        UNION ALL SELECT 'FRSMSPM01', 'SPM', N'Chính sách giá bán', 'Price policies', 'SM_prtPriceMatrix', N'Số lượng từ', N'Đơn giá', N'Thành tiền'
+        UNION ALL SELECT 'FRSMSRC01', 'SRC', N'Chi phí bán hàng', 'Selling costs', 'SM_prtResultCom', N'Doanh số', N'Tỷ lệ', N'Hoa hồng'
+        UNION ALL SELECT 'FRSMSM101', 'SM1', N'Kế hoạch giao hàng', 'Delivery plan', 'SM_prtMaster', N'Số lượng', N'Đơn giá', N'Thành tiền'
+        UNION ALL SELECT 'FRSMSM201', 'SM2', N'Kế hoạch giao hàng đóng gói', 'Packed delivery plan', 'SM_prtMaster', N'Số kiện', N'Đơn giá', N'Thành tiền') t;
+INSERT INTO FR_tblFastReportSQL (MRowID, DataID, SQLQuery, IsPivot) VALUES
+('FRSMSPS01', 'DT1', 'SELECT * FROM [z@OutputName_SM_tmpPriceStd] ORDER BY DocDate, ItemID', 1),
+('FRSMSPR01', 'DT1', 'SELECT * FROM [z@OutputName_SM_tmpPriceRange] ORDER BY DocID, ItemID', 1),
+('FRSMSPM01', 'DT1', 'SELECT * FROM [z@OutputName_SM_tmpPriceMatrix] ORDER BY DocID, ObjectID, ItemID, Qty', 1),
+('FRSMSRC01', 'DT1', 'SELECT * FROM [z@OutputName_SM_tmpResultCom] ORDER BY DocID, ObjectID', 1),
+('FRSMSM101', 'DT1', 'SELECT * FROM [z@OutputName_SM_tmpMaster] ORDER BY DocID, DocDate', 1),
+('FRSMSM201', 'DT1', 'SELECT * FROM [z@OutputName_SM_tmpMaster] ORDER BY DocID, DocDate', 1);
