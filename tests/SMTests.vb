@@ -91,7 +91,7 @@ Public Class SMTests
     End Sub
 
     <Fact>
-    Public Sub PriceStd_SavesTheItemsPriceAndItComesBackOnReopen()
+    Public Sub PriceStd_SavesTheItemsPriceAndItComesBackOnReopenAndPrints()
         Clear()
         Dim screen = Session.Open("SPS")
         Session.Press(screen, "btnAdd")
@@ -101,6 +101,10 @@ Public Class SMTests
         Dim reopened = Session.Open("SPS")
         Pick(reopened, "Memo1", "T7 giá chuẩn")
         Assert.Equal(Item & " 105", Cell(reopened, "dgvItem", "ItemID") & " " & Cell(reopened, "dgvItem", "UnitUM"))
+        ' Printed, the sheet's line goes to the standard prices' template.
+        Session.Press(reopened, "btnPrint")
+        Assert.Equal({Item & " 105"}, Rows("SELECT CONCAT(ItemID, ' ', ROUND(Price)) FROM `z" & JS_OutputName & "_SM_tmpPriceStd`"))
+        Assert.Equal("SPS", reopened.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single().ParaFR.ReportID)
     End Sub
 
     <Fact>

@@ -1,0 +1,154 @@
+-- SM's order reports over the orders that SO's screen saves (SM_tblOrder, SM_tblOrderItem) and the notes that deliver them (SM_tblDeliverySub
+-- by SODRowID; a return's lines count minus): SM61/SM69 SM_rpt61Trial (each line ordered, delivered, left), SM63 SM_rpt63Logs (the notes of
+-- the orders), SM64 SM_rpt64Schd (what is left by delivery date), SM65 SM_rpt65Parent (parent orders and their child orders' lines), SM66
+-- SM_rpt66Closed (the closed orders), SM72 SM_rpt72Lists (the orders), SM73 SM_rpt73Implm (the master plans' lines). Filters and output
+-- as SM_Report.sql's.
+
+DELIMITER //
+
+-- SM_tmpLine: the order lines the filters take; iSO 1 not closed and dated up to Date2, 2 dated Date1..Date2, 3 not closed; iObject 2
+-- domestic customers, 3 overseas.
+CREATE PROCEDURE SM_spReport_Orders(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN SOID VARCHAR(250), IN CreatorID VARCHAR(250),
+    IN ObjectID VARCHAR(250), IN StaffID VARCHAR(250), IN StoreID VARCHAR(250), IN ItemGrpID VARCHAR(250), IN ItemID VARCHAR(250),
+    IN ColorID VARCHAR(250), IN SizeID VARCHAR(250), IN iSO TINYINT, IN iObject TINYINT, IN IsBranch BOOLEAN)
+BEGIN
+    DROP TEMPORARY TABLE IF EXISTS SM_tmpLine;
+    CREATE TEMPORARY TABLE SM_tmpLine AS
+    SELECT r.MRowID, r.OrderID AS SOID, r.OrderDate, r.BranchID, r.ObjectID, IFNULL(o.ObjectName1, '') AS ObjectName1, r.StaffID, r.Memo1,
+           r.ContractNo, r.IsParent, r.iApp, r.iClosed, r.CreatorID, d.RowID, d.SOMRowID, d.SODRowID, d.DevDate, d.StoreID, d.ItemID,
+           IFNULL(c.ItemName1, '') AS ItemName1, IFNULL(c.ItemGrpID, '') AS ItemGrpID, d.ColorID, d.SizeID, d.UMID, d.QtyUM, d.QtyUM1, d.UnitUM,
+           d.BaseAmt, d.BaseAmtBefVat, d.BaseAmtVat, d.IsReserve, IFNULL(k.QtyDev, 0) AS QtyDev, d.QtyUM1 - IFNULL(k.QtyDev, 0) AS QtyLeft
+      FROM SM_tblOrder r JOIN SM_tblOrderItem d ON d.MRowID = r.MRowID
+      LEFT JOIN CL_tblObjectList o ON o.ObjectID = r.ObjectID LEFT JOIN CL_tblItemList c ON c.ItemID = d.ItemID
+      LEFT JOIN (SELECT b.SODRowID, SUM(IF(e.TransID = 'ST', -1, 1) * i.QtyUM1) AS QtyDev
+                   FROM SM_tblDeliverySub b JOIN SM_tblDeliveryItem i ON i.RowID = b.RowID JOIN GA_tblEntry e ON e.MRowID = i.MRowID
+                  WHERE b.SODRowID <> '' GROUP BY b.SODRowID) k ON k.SODRowID = d.RowID
+     WHERE d.ItemID <> '' AND CASE IFNULL(iSO, 1) WHEN 2 THEN r.OrderDate BETWEEN Date1 AND Date2 WHEN 3 THEN r.iClosed = 0
+                                                  ELSE r.OrderDate <= Date2 AND r.iClosed = 0 END
+       AND (IFNULL(iObject, 1) NOT IN (2, 3) OR IFNULL(o.IsOversea, 0) = (iObject = 3))
+       AND (NOT IFNULL(IsBranch, 0) OR PM_fnPick(SessionID, 'ADB', '<Listed>', r.BranchID)
+            OR NOT EXISTS (SELECT 1 FROM CZ_tblPrintListed k2 WHERE k2.SessionID = SessionID AND k2.ListID = 'ADB'))
+       AND PM_fnPick(SessionID, 'SO', SOID, r.OrderID) AND PM_fnPick(SessionID, 'ADU', CreatorID, r.CreatorID)
+       AND PM_fnPick(SessionID, 'CLO', ObjectID, r.ObjectID) AND PM_fnPick(SessionID, 'CLOS', StaffID, r.StaffID)
+       AND PM_fnPick(SessionID, 'CLS', StoreID, d.StoreID) AND PM_fnPick(SessionID, 'CLIG', ItemGrpID, IFNULL(c.ItemGrpID, ''))
+       AND PM_fnPick(SessionID, 'CLI', ItemID, d.ItemID) AND PM_fnPick(SessionID, 'CLIC', ColorID, d.ColorID)
+       AND PM_fnPick(SessionID, 'CLIZ', SizeID, d.SizeID);
+END //
+
+-- Đơn hàng: tình trạng giao hàng (and SM69's order sales): each order line, what the notes delivered of it and what is left.
+CREATE PROCEDURE SM_rpt61Trial(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN SOID VARCHAR(250), IN CreatorID VARCHAR(250),
+    IN ObjectID VARCHAR(250), IN ItemGrpID VARCHAR(250), IN ItemID VARCHAR(250), IN ColorID VARCHAR(250), IN SizeID VARCHAR(250), IN iSO TINYINT,
+    IN iObject TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN IsAdmin BOOLEAN, IN LoginID VARCHAR(50), IN MenuID VARCHAR(20), IN OutputName VARCHAR(100))
+BEGIN
+    CALL SM_spReport_Orders(SessionID, Date1, Date2, SOID, CreatorID, ObjectID, '', '', ItemGrpID, ItemID, ColorID, SizeID, iSO, iObject, IsBranch);
+    DROP TEMPORARY TABLE IF EXISTS SM_tmpOut;
+    CREATE TEMPORARY TABLE SM_tmpOut AS SELECT l.* FROM SM_tmpLine l ORDER BY l.OrderDate, l.SOID, l.RowID;
+    CALL SM_spReport_Output(OutputName, 'SM_tmp61Trial1,SM_tmp61Trial2', IsReturn);
+END //
+
+-- Đơn hàng: phiếu giao hàng: each note or return line that carries an order line.
+CREATE PROCEDURE SM_rpt63Logs(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN SOID VARCHAR(250), IN CreatorID VARCHAR(250),
+    IN ObjectID VARCHAR(250), IN ItemGrpID VARCHAR(250), IN ItemID VARCHAR(250), IN ColorID VARCHAR(250), IN SizeID VARCHAR(250), IN iSO TINYINT,
+    IN iObject TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN IsAdmin BOOLEAN, IN LoginID VARCHAR(50), IN MenuID VARCHAR(20), IN OutputName VARCHAR(100))
+BEGIN
+    CALL SM_spReport_Orders(SessionID, Date1, Date2, SOID, CreatorID, ObjectID, '', '', ItemGrpID, ItemID, ColorID, SizeID, iSO, iObject, IsBranch);
+    DROP TEMPORARY TABLE IF EXISTS SM_tmpOut;
+    CREATE TEMPORARY TABLE SM_tmpOut AS
+    SELECT l.SOID, l.OrderDate, l.ObjectID, l.ObjectName1, l.ItemID, l.ItemName1, l.QtyUM1 AS QtySO, e.TransID, e.MRowID AS SIMRowID,
+           e.DocumentID AS SIID, e.DocumentDate AS SIDate, IF(e.TransID = 'ST', -1, 1) * i.QtyUM1 AS QtyUM1,
+           IF(e.TransID = 'ST', -1, 1) * i.BaseAmtBefVat AS BaseAmtBefVat
+      FROM SM_tmpLine l JOIN SM_tblDeliverySub b ON b.SODRowID = l.RowID JOIN SM_tblDeliveryItem i ON i.RowID = b.RowID
+      JOIN GA_tblEntry e ON e.MRowID = i.MRowID
+     ORDER BY l.SOID, e.DocumentDate, e.DocumentID;
+    CALL SM_spReport_Output(OutputName, 'SM_tmp63Logs1,SM_tmp63Logs2', IsReturn);
+END //
+
+-- Đơn hàng: lịch hẹn giao hàng: what is left to deliver of each line by its delivery date; IsReserve the lines held in stock only.
+CREATE PROCEDURE SM_rpt64Schd(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN SOID VARCHAR(250), IN CreatorID VARCHAR(250),
+    IN ObjectID VARCHAR(250), IN StoreID VARCHAR(250), IN ItemID VARCHAR(250), IN ColorID VARCHAR(250), IN SizeID VARCHAR(250), IN iSO TINYINT,
+    IN iObject TINYINT, IN IsReserve BOOLEAN, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN IsAdmin BOOLEAN, IN LoginID VARCHAR(50),
+    IN MenuID VARCHAR(20), IN OutputName VARCHAR(100))
+BEGIN
+    CALL SM_spReport_Orders(SessionID, Date1, Date2, SOID, CreatorID, ObjectID, '', StoreID, '', ItemID, ColorID, SizeID, iSO, iObject, IsBranch);
+    DROP TEMPORARY TABLE IF EXISTS SM_tmpOut;
+    CREATE TEMPORARY TABLE SM_tmpOut AS
+    SELECT l.* FROM SM_tmpLine l WHERE l.QtyLeft > 0 AND (NOT IFNULL(IsReserve, 0) OR l.IsReserve) ORDER BY l.DevDate, l.SOID, l.RowID;
+    CALL SM_spReport_Output(OutputName, 'SM_tmp64Schd1,SM_tmp64Schd2', IsReturn);
+END //
+
+-- Tình trạng đơn hàng tổng: the parent orders' lines (SM_tmp65Parent2) with what their child orders took, and the child orders' lines
+-- (SM_tmp61Trial2); the parents' rows come back.
+CREATE PROCEDURE SM_rpt65Parent(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN SOID VARCHAR(250), IN CreatorID VARCHAR(250),
+    IN ObjectID VARCHAR(250), IN ItemGrpID VARCHAR(250), IN ItemID VARCHAR(250), IN ColorID VARCHAR(250), IN SizeID VARCHAR(250), IN iSO TINYINT,
+    IN iObject TINYINT, IN IsBranch BOOLEAN, IN IsAdmin BOOLEAN, IN LoginID VARCHAR(50), IN MenuID VARCHAR(20), IN OutputName VARCHAR(100))
+BEGIN
+    CALL SM_spReport_Orders(SessionID, Date1, Date2, SOID, CreatorID, ObjectID, '', '', ItemGrpID, ItemID, ColorID, SizeID, iSO, iObject, IsBranch);
+    DROP TEMPORARY TABLE IF EXISTS SM_tmpOut;
+    CREATE TEMPORARY TABLE SM_tmpOut AS
+    SELECT c.SOID, c.OrderDate, c.ObjectID, c.ObjectName1, c.ItemID, c.ItemName1, c.QtyUM1, c.QtyDev, c.QtyLeft, IFNULL(p.OrderID, '') AS ParentID,
+           c.SODRowID AS ParentRowID
+      FROM SM_tblOrderItem x JOIN SM_tmpLine c ON c.RowID = x.RowID LEFT JOIN SM_tblOrder p ON p.MRowID = c.SOMRowID
+     WHERE c.IsParent = 0 AND c.SODRowID <> '';
+    CALL SM_spReport_Output(OutputName, 'SM_tmp61Trial2', 0);
+    CALL SM_spReport_Orders(SessionID, Date1, Date2, SOID, CreatorID, ObjectID, '', '', ItemGrpID, ItemID, ColorID, SizeID, iSO, iObject, IsBranch);
+    CREATE TEMPORARY TABLE SM_tmpOut AS
+    SELECT l.MRowID, l.SOID, l.OrderDate, l.ObjectID, l.ObjectName1, l.RowID, l.ItemID, l.ItemName1, l.UMID, l.QtyUM1 AS QtyUMSOM,
+           IFNULL(k.QtyUM1, 0) AS QtyUMSOP, l.QtyUM1 - IFNULL(k.QtyUM1, 0) AS QtyUMSOR
+      FROM SM_tmpLine l LEFT JOIN (SELECT d.SODRowID, SUM(d.QtyUM1) AS QtyUM1 FROM SM_tblOrderItem d WHERE d.SODRowID <> '' GROUP BY d.SODRowID) k ON k.SODRowID = l.RowID
+     WHERE l.IsParent
+     ORDER BY l.OrderDate, l.SOID, l.RowID;
+    CALL SM_spReport_Output(OutputName, 'SM_tmp65Parent1,SM_tmp65Parent2', 1);
+END //
+
+-- Đơn hàng: kết thúc đơn hàng: the closed orders dated Date1..Date2, each line with what was delivered of it.
+CREATE PROCEDURE SM_rpt66Closed(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN SOID VARCHAR(250), IN CreatorID VARCHAR(250),
+    IN ObjectID VARCHAR(250), IN RItemID VARCHAR(250), IN iSO TINYINT, IN iObject TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN,
+    IN IsAdmin BOOLEAN, IN LoginID VARCHAR(50), IN MenuID VARCHAR(20), IN OutputName VARCHAR(100))
+BEGIN
+    CALL SM_spReport_Orders(SessionID, Date1, Date2, SOID, CreatorID, ObjectID, '', '', '', '', '', '', 2, iObject, IsBranch);
+    DROP TEMPORARY TABLE IF EXISTS SM_tmpOut;
+    CREATE TEMPORARY TABLE SM_tmpOut AS
+    SELECT l.* FROM SM_tmpLine l WHERE l.iClosed <> 0 AND PM_fnPick(SessionID, 'CLIR', RItemID, l.ItemID) ORDER BY l.OrderDate, l.SOID, l.RowID;
+    CALL SM_spReport_Output(OutputName, 'SM_tmp66Closed', IsReturn);
+END //
+
+-- Đơn hàng: one row an order with its totals; iApp 1 all, else the orders of that approval state.
+CREATE PROCEDURE SM_rpt72Lists(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN ObjectID VARCHAR(250), IN StaffID VARCHAR(250),
+    IN SOID VARCHAR(250), IN ItemID VARCHAR(250), IN iSO TINYINT, IN iApp TINYINT, IN iObject TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN,
+    IN IsAdmin BOOLEAN, IN LoginID VARCHAR(50), IN MenuID VARCHAR(20), IN OutputName VARCHAR(100))
+BEGIN
+    CALL SM_spReport_Orders(SessionID, Date1, Date2, SOID, '', ObjectID, StaffID, '', '', ItemID, '', '', IF(iSO = 4, 3, iSO), iObject, IsBranch);
+    DROP TEMPORARY TABLE IF EXISTS SM_tmpOut;
+    CREATE TEMPORARY TABLE SM_tmpOut AS
+    SELECT l.MRowID, l.SOID, l.OrderDate, l.BranchID, l.ObjectID, MAX(l.ObjectName1) AS ObjectName1, l.StaffID, l.Memo1, l.ContractNo, l.iApp,
+           l.iClosed, l.CreatorID, SUM(l.QtyUM1) AS QtyUM1, SUM(l.QtyDev) AS QtyDev, SUM(l.BaseAmtBefVat) AS BaseAmtBefVat,
+           SUM(l.BaseAmtVat) AS BaseAmtVat, SUM(l.BaseAmtBefVat + l.BaseAmtVat) AS BaseAmtAftVat
+      FROM SM_tmpLine l WHERE IFNULL(iApp, 1) <= 1 OR l.iApp = iApp
+     GROUP BY l.MRowID, l.SOID, l.OrderDate, l.BranchID, l.ObjectID, l.StaffID, l.Memo1, l.ContractNo, l.iApp, l.iClosed, l.CreatorID
+     ORDER BY l.OrderDate, l.SOID;
+    CALL SM_spReport_Output(OutputName, 'SM_tmp72Lists', IsReturn);
+END //
+
+-- Kế hoạch giao hàng: the master plans dated Date1..Date2 (iSM 2: the open ones), each line with its order; SM_tmp73Implm5 holds no
+-- production stages (SM's plans keep none).
+CREATE PROCEDURE SM_rpt73Implm(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN ObjectID VARCHAR(250), IN SMID VARCHAR(250),
+    IN SOID VARCHAR(250), IN StageID VARCHAR(250), IN iSM TINYINT, IN iObject TINYINT, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
+BEGIN
+    DROP TEMPORARY TABLE IF EXISTS SM_tmpOut;
+    CREATE TEMPORARY TABLE SM_tmpOut AS SELECT '' AS StageID, '' AS StageName1 LIMIT 0;
+    CALL SM_spReport_Output(OutputName, 'SM_tmp73Implm5', 0);
+    CREATE TEMPORARY TABLE SM_tmpOut AS
+    SELECT m.MRowID, m.MasterID AS SMID, m.MasterDate, m.Date1, m.Date2, m.AssigneeID, m.Memo1, m.iClosed, IFNULL(r.OrderID, '') AS SOID,
+           IFNULL(r.ObjectID, '') AS ObjectID, IFNULL(o.ObjectName1, '') AS ObjectName1, IFNULL(d.ItemID, '') AS ItemID,
+           IFNULL(c.ItemName1, '') AS ItemName1, i.DevDate, i.QtyUM1, i.QtyUM2, i.QtyUM3, i.ContNo
+      FROM SM_tblMaster m JOIN SM_tblMasterItem i ON i.MRowID = m.MRowID LEFT JOIN SM_tblOrder r ON r.MRowID = i.SOMRowID
+      LEFT JOIN SM_tblOrderItem d ON d.RowID = i.SODRowID LEFT JOIN CL_tblObjectList o ON o.ObjectID = r.ObjectID
+      LEFT JOIN CL_tblItemList c ON c.ItemID = d.ItemID
+     WHERE m.MasterDate BETWEEN Date1 AND Date2 AND (IFNULL(iSM, 1) <> 2 OR m.iClosed = 0)
+       AND PM_fnPick(SessionID, 'CLO', ObjectID, IFNULL(r.ObjectID, '')) AND PM_fnPick(SessionID, 'SM', SMID, m.MasterID)
+       AND PM_fnPick(SessionID, 'SO', SOID, IFNULL(r.OrderID, ''))
+     ORDER BY m.MasterDate, m.MasterID, i.iRow;
+    CALL SM_spReport_Output(OutputName, 'SM_tmp73Implm1,SM_tmp73Implm2', IsReturn);
+END //
+
+DELIMITER ;
