@@ -142,3 +142,25 @@ BEGIN
 END //
 
 DELIMITER ;
+
+-- Hoạch định nhu cầu (SO's print menu, template SMMP): the materials the order's lines need by the products' norms (MM_tblNorm, the
+-- version in force at the order's date, else the latest): ObjectID the product, Qty its quantity ordered, Price the norm of a unit
+-- with its loss, Amount what is needed.
+DELIMITER //
+
+CREATE PROCEDURE SM_prtOrderMP(IN MRowID VARCHAR(20), IN OutputName VARCHAR(100))
+BEGIN
+    DROP TEMPORARY TABLE IF EXISTS SM_ttPrint;
+    CREATE TEMPORARY TABLE SM_ttPrint AS
+    SELECT r.MRowID, r.OrderID AS DocID, r.OrderDate AS DocDate, d.ItemID AS ObjectID, m.MItemID AS ItemID, IFNULL(i.ItemName1, '') AS ItemName1,
+           IFNULL(i.UMID1, '') AS UMID, d.QtyUM1 AS Qty, m.QtyUM1 * (1 + m.LossPer / 100) AS Price, d.QtyUM1 * m.QtyUM1 * (1 + m.LossPer / 100) AS Amount
+      FROM SM_tblOrder r JOIN SM_tblOrderItem d ON d.MRowID = r.MRowID
+      JOIN MM_tblNorm n ON n.MRowID = (SELECT x.MRowID FROM MM_tblNorm x WHERE x.FItemID = d.ItemID AND x.FColorID = d.ColorID AND x.FSizeID = d.SizeID
+                                        ORDER BY x.VerDate1 <= IFNULL(r.OrderDate, NOW()) DESC, x.VerDate1 DESC LIMIT 1)
+      JOIN MM_tblNormM m ON m.MRowID = n.MRowID LEFT JOIN CL_tblItemList i ON i.ItemID = m.MItemID
+     WHERE r.MRowID = MRowID
+     ORDER BY d.iRow, m.iRow;
+    CALL SM_spPrintKeep(OutputName, 'SM_tmpOrderMP');
+END //
+
+DELIMITER ;

@@ -1,7 +1,7 @@
 -- SM's order reports over the orders that SO's screen saves (SM_tblOrder, SM_tblOrderItem) and the notes that deliver them (SM_tblDeliverySub
 -- by SODRowID; a return's lines count minus): SM61/SM69 SM_rpt61Trial (each line ordered, delivered, left), SM63 SM_rpt63Logs (the notes of
 -- the orders), SM64 SM_rpt64Schd (what is left by delivery date), SM65 SM_rpt65Parent (parent orders and their child orders' lines), SM66
--- SM_rpt66Closed (the closed orders), SM72 SM_rpt72Lists (the orders), SM73 SM_rpt73Implm (the master plans' lines). Filters and output
+-- SM_rpt66Closed (the closed orders), SM72 SM_rpt72Lists (the orders), SM73 SM_rpt73Implm (the master plans' lines), SM71 SM_rpt71Trial (what production's plans took of them). Filters and output
 -- as SM_Report.sql's.
 
 DELIMITER //
@@ -149,6 +149,32 @@ BEGIN
        AND PM_fnPick(SessionID, 'SO', SOID, IFNULL(r.OrderID, ''))
      ORDER BY m.MasterDate, m.MasterID, i.iRow;
     CALL SM_spReport_Output(OutputName, 'SM_tmp73Implm1,SM_tmp73Implm2', IsReturn);
+END //
+
+-- Yêu cầu triển khai SX: tình trạng lập KHTK: each master plan line (iSM 1 not closed and dated up to Date2, 2 dated Date1..Date2, 3 not
+-- closed), what production's master plans took of it (MM_tblMasterR by SMMRowID and SODRowID) and what is left to plan.
+CREATE PROCEDURE SM_rpt71Trial(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN SMID VARCHAR(250), IN ItemGrpID VARCHAR(250),
+    IN ItemID VARCHAR(250), IN ColorID VARCHAR(250), IN SizeID VARCHAR(250), IN iSM TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN,
+    IN OutputName VARCHAR(100))
+BEGIN
+    DROP TEMPORARY TABLE IF EXISTS SM_tmpOut;
+    CREATE TEMPORARY TABLE SM_tmpOut AS
+    SELECT m.MRowID, m.MasterID AS SMID, m.MasterDate, m.AssigneeID, m.Memo1, IFNULL(r.OrderID, '') AS SOID, IFNULL(r.ObjectID, '') AS ObjectID,
+           IFNULL(d.ItemID, '') AS ItemID, IFNULL(c.ItemName1, '') AS ItemName1, IFNULL(c.ItemGrpID, '') AS ItemGrpID, IFNULL(d.ColorID, '') AS ColorID,
+           IFNULL(d.SizeID, '') AS SizeID, i.DevDate, i.QtyUM1, IFNULL(k.QtyUM1, 0) AS QtyMM, i.QtyUM1 - IFNULL(k.QtyUM1, 0) AS QtyLeft
+      FROM SM_tblMaster m JOIN SM_tblMasterItem i ON i.MRowID = m.MRowID LEFT JOIN SM_tblOrder r ON r.MRowID = i.SOMRowID
+      LEFT JOIN SM_tblOrderItem d ON d.RowID = i.SODRowID LEFT JOIN CL_tblItemList c ON c.ItemID = d.ItemID
+      LEFT JOIN (SELECT x.SMMRowID, x.SODRowID, SUM(x.QtyUM1) AS QtyUM1 FROM MM_tblMasterR x GROUP BY x.SMMRowID, x.SODRowID) k
+             ON k.SMMRowID = m.MRowID AND k.SODRowID = i.SODRowID
+     WHERE CASE IFNULL(iSM, 1) WHEN 2 THEN m.MasterDate BETWEEN Date1 AND Date2 WHEN 3 THEN m.iClosed = 0
+                                ELSE m.MasterDate <= Date2 AND m.iClosed = 0 END
+       AND (NOT IFNULL(IsBranch, 0) OR PM_fnPick(SessionID, 'ADB', '<Listed>', m.BranchID)
+            OR NOT EXISTS (SELECT 1 FROM CZ_tblPrintListed k2 WHERE k2.SessionID = SessionID AND k2.ListID = 'ADB'))
+       AND PM_fnPick(SessionID, 'SM', SMID, m.MasterID) AND PM_fnPick(SessionID, 'CLIG', ItemGrpID, IFNULL(c.ItemGrpID, ''))
+       AND PM_fnPick(SessionID, 'CLI', ItemID, IFNULL(d.ItemID, '')) AND PM_fnPick(SessionID, 'CLIC', ColorID, IFNULL(d.ColorID, ''))
+       AND PM_fnPick(SessionID, 'CLIZ', SizeID, IFNULL(d.SizeID, ''))
+     ORDER BY m.MasterDate, m.MasterID, i.iRow;
+    CALL SM_spReport_Output(OutputName, 'SM_tmp71Trial1,SM_tmp71Trial2', IsReturn);
 END //
 
 DELIMITER ;

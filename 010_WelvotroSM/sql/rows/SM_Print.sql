@@ -254,7 +254,7 @@ INSERT INTO FR_tblFastReportSQL (MRowID, DataID, SQLQuery, IsPivot) VALUES
 ('FRSMSO301', 'DT1', 'SELECT * FROM [z@OutputName_SM_tmpOrder] ORDER BY OrderDate, OrderID, iRow', 1),
 ('FRSMSQ101', 'DT1', 'SELECT * FROM [z@OutputName_SM_tmpQuote] ORDER BY QuoteDate, QuoteID, iRow', 1);
 
--- The templates of the price sheets and policies (SPS, SPR, SPM), the selling costs (SRC) and the master plans (SM1, SM2), one layout
+-- The templates of the price sheets and policies (SPS, SPR, SPM), the selling costs (SRC) the master plans (SM1, SM2) and the orders' material needs (SMMP), one layout
 -- over SM_prtPriceStd's .. SM_prtMaster's tables (SM_Print.sql): title {T}, the headers of Qty, Price and Amount {Q}, {P}, {A}.
 SET @SM_frx = N'<?xml version="1.0" encoding="utf-8"?>
 <Report ReportInfo.Name="{N}">
@@ -296,11 +296,13 @@ SELECT t.MRowID, t.ReportID, t.Name1, t.Name2, UPPER(t.Name1), UPPER(t.Name2), '
         UNION ALL SELECT 'FRSMSPM01', 'SPM', N'Chính sách giá bán', 'Price policies', 'SM_prtPriceMatrix', N'Số lượng từ', N'Đơn giá', N'Thành tiền'
         UNION ALL SELECT 'FRSMSRC01', 'SRC', N'Chi phí bán hàng', 'Selling costs', 'SM_prtResultCom', N'Doanh số', N'Tỷ lệ', N'Hoa hồng'
         UNION ALL SELECT 'FRSMSM101', 'SM1', N'Kế hoạch giao hàng', 'Delivery plan', 'SM_prtMaster', N'Số lượng', N'Đơn giá', N'Thành tiền'
-        UNION ALL SELECT 'FRSMSM201', 'SM2', N'Kế hoạch giao hàng đóng gói', 'Packed delivery plan', 'SM_prtMaster', N'Số kiện', N'Đơn giá', N'Thành tiền') t;
+        UNION ALL SELECT 'FRSMSM201', 'SM2', N'Kế hoạch giao hàng đóng gói', 'Packed delivery plan', 'SM_prtMaster', N'Số kiện', N'Đơn giá', N'Thành tiền'
+        UNION ALL SELECT 'FRSMSMP01', 'SMMP', N'Hoạch định nhu cầu', 'Material requirements', 'SM_prtOrderMP', N'SL sản phẩm', N'Định mức', N'Nhu cầu') t;
 INSERT INTO FR_tblFastReportSQL (MRowID, DataID, SQLQuery, IsPivot) VALUES
 ('FRSMSPS01', 'DT1', 'SELECT * FROM [z@OutputName_SM_tmpPriceStd] ORDER BY DocDate, ItemID', 1),
 ('FRSMSPR01', 'DT1', 'SELECT * FROM [z@OutputName_SM_tmpPriceRange] ORDER BY DocID, ItemID', 1),
 ('FRSMSPM01', 'DT1', 'SELECT * FROM [z@OutputName_SM_tmpPriceMatrix] ORDER BY DocID, ObjectID, ItemID, Qty', 1),
 ('FRSMSRC01', 'DT1', 'SELECT * FROM [z@OutputName_SM_tmpResultCom] ORDER BY DocID, ObjectID', 1),
 ('FRSMSM101', 'DT1', 'SELECT * FROM [z@OutputName_SM_tmpMaster] ORDER BY DocID, DocDate', 1),
-('FRSMSM201', 'DT1', 'SELECT * FROM [z@OutputName_SM_tmpMaster] ORDER BY DocID, DocDate', 1);
+('FRSMSM201', 'DT1', 'SELECT * FROM [z@OutputName_SM_tmpMaster] ORDER BY DocID, DocDate', 1),
+('FRSMSMP01', 'DT1', 'SELECT * FROM [z@OutputName_SM_tmpOrderMP] ORDER BY ObjectID, ItemID', 1);
