@@ -228,13 +228,8 @@ Public Class BMTests
         Assert.Equal("6427/DA1:500/100/400", String.Join(" ", rows.Rows.Cast(Of DataRow).Select(Function(r) r("AcctID") & "/" & r("ProjID") & ":" & CDec(r("BudgetAmt")).ToString("0") & "/" & CDec(r("ActualAmt")).ToString("0") & "/" & CDec(r("RemainAmt")).ToString("0"))))
     End Sub
 
-    ' BMS's Get: the customers ticked in the picker become the plan's lines, with their names.
-    <Fact>
-    Public Sub SalesPlanGetsTheTickedCustomersAsLines()
-        Exec("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, IsCustomer) VALUES ('BMTK', 'Khách thử', 1)")
-        Dim screen = Session.Open("BMS")
-        Session.Press(screen, "btnAdd")
-        Session.Enter(screen, "cmbApplyID", "OJ")
+    ' Presses the plan's Get in its tools, ticks the code in the picker that opens and takes it.
+    Private Shared Sub GetTicked(screen As Form, code As String)
         Dim timer As New Timer With {.Interval = 100}
         AddHandler timer.Tick, Sub()
                                    Dim f = Application.OpenForms.OfType(Of Welvotro.AP.AP_frmPrintListed).FirstOrDefault(Function(x) x.Visible)
@@ -243,7 +238,7 @@ Public Class BMTests
                                    Session.Find(Of JS_FindBar)(f, "JS_FindBar1").Find()
                                    Dim list = Session.Find(Of JS_GridView)(f, "dgvList")
                                    For i = 0 To list.RowCount - 1
-                                       If "BMTK".Equals(list.GetRowCellValue(i, "PrintID")) Then list.CheckSelection.SelectRow(i, True)
+                                       If code.Equals(list.GetRowCellValue(i, "PrintID")) Then list.CheckSelection.SelectRow(i, True)
                                    Next
                                    Session.Press(f, "btnSave")
                                    f.Close()
@@ -253,7 +248,90 @@ Public Class BMTests
         tabs.GetType().GetMethod("RaiseHeaderButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(tabs, {tabs.CustomHeaderButtons(0)})
         Session.Press(screen, "btnGet")
         timer.Dispose()
+    End Sub
+
+    ' BMS's Get: the customers ticked in the picker become the plan's lines, with their names.
+    <Fact>
+    Public Sub SalesPlanGetsTheTickedCustomersAsLines()
+        Exec("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, IsCustomer) VALUES ('BMTK', 'Khách thử', 1)")
+        Dim screen = Session.Open("BMS")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "cmbApplyID", "OJ")
+        GetTicked(screen, "BMTK")
         Dim lines = CType(Session.Find(Of GridView)(screen, "dgvDetail").DataSource, DataTable)
         Assert.Equal({"BMTK Khách thử"}, lines.Rows.Cast(Of DataRow).Select(Function(r) r("DetailID") & " " & r("DetailName")).ToArray())
+    End Sub
+
+    ' An item of its own unit, for the purchase plans.
+    Private Shared Sub PurchaseItem()
+        Exec("DELETE FROM BM_tblPurchaseDetail") : Exec("DELETE FROM BM_tblPurchase")
+        Exec("INSERT IGNORE INTO CL_tblItemUM (UMID, UMName1) VALUES ('BMTU', 'Thùng')")
+        Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1, UMID) VALUES ('BMTP', 'Hàng mua thử', 'BMTU')")
+    End Sub
+
+    ' BMP: an item ticked in the picker becomes the plan's line with the item's unit; with its quantity and amount the plan saves,
+    ' reopens with the line, and prints.
+    <Fact>
+    Public Sub PurchasePlanGetsTheItemWithItsUnitSavesReopensAndPrints()
+        PurchaseItem()
+        Dim screen = Session.Open("BMP")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "txtMemo1", "Mua thử")
+        GetTicked(screen, "BMTP")
+        Dim lines = CType(Session.Find(Of GridView)(screen, "dgvDetail").DataSource, DataTable)
+        Assert.Equal("BMTU", lines.Rows(0)("UMID"))
+        lines.Rows(0)("BudgetQty") = 12 : lines.Rows(0)("BudgetAmt") = 3600000
+        Session.Press(screen, "btnSave")
+        screen = Session.Open("BMP")
+        Assert.Equal(3600000D, CDec(Session.Find(Of GridView)(screen, "dgvList").GetRowCellValue(0, "BudgetAmt")))
+        Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabList").SelectedTabPage = Session.Find(Of DevExpress.XtraTab.XtraTabPage)(screen, "pageDoc")
+        Application.DoEvents()
+        Dim reopened = Session.Find(Of GridView)(screen, "dgvDetail")
+        Assert.Equal("BMTP Hàng mua thử BMTU 12", String.Join(" ", {"DetailID", "DetailName", "UMID", "BudgetQty"}.Select(Function(c) CStr(reopened.GetRowCellValue(0, c)).Replace(".0000", ""))))
+        Session.Press(screen, "btnPrint")
+        Assert.Contains("Hàng mua thử", Printed())
+    End Sub
+
+    ' A period holds one purchase plan of an apply-to code: a copy of the plan is refused in its own period and, moved to the next
+    ' period, saves with the lines it copied.
+    <Fact>
+    Public Sub PurchasePlanCopyIsRefusedInItsPeriodAndSavesInTheNext()
+        PurchaseItem()
+        Exec("INSERT INTO BM_tblPurchase (MRowID, BranchID, PeriodID, ApplyID) VALUES ('BMP1', '" & JS_BranchID & "', '" & JS_PeriodID & "', 'IT')")
+        Exec("INSERT INTO BM_tblPurchaseDetail (MRowID, DetailID, UMID, BudgetQty, BudgetAmt) VALUES ('BMP1', 'BMTP', 'BMTU', 3, 900)")
+        Dim screen = Session.Open("BMP")
+        Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabList").SelectedTabPage = Session.Find(Of DevExpress.XtraTab.XtraTabPage)(screen, "pageDoc")
+        Application.DoEvents()
+        Session.Find(Of JS_Button)(screen, "btnAdd").MenuStrip.Items("mnuCopy").PerformClick()
+        Session.Press(screen, "btnSave")
+        Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM BM_tblPurchase")))
+        Dim nextPeriod = CStr(Scalar("SELECT MIN(p.PeriodID) FROM AD_tblPeriodList p WHERE p.PeriodID > '" & JS_PeriodID & "'"))
+        Session.Enter(screen, "cmbPeriodID", nextPeriod)
+        Session.Press(screen, "btnSave")
+        Assert.Equal("BMTP BMTU 3 900", CStr(Scalar("SELECT CONCAT_WS(' ', d.DetailID, d.UMID, CAST(d.BudgetQty AS SIGNED), CAST(d.BudgetAmt AS SIGNED)) FROM BM_tblPurchaseDetail d " &
+            "JOIN BM_tblPurchase h ON h.MRowID = d.MRowID WHERE h.PeriodID = '" & nextPeriod & "'")))
+    End Sub
+
+    ' BM54's pivot view: the cash plan's lines of the period go into the pivot's workbook.
+    <Fact>
+    Public Sub CashPlanReportPivotsThePlan()
+        Exec("DELETE FROM BM_tblCashDetail") : Exec("DELETE FROM BM_tblCash")
+        Exec("DELETE FROM CL_tblPRTypeList WHERE PRTypeID = 'BMT3'")
+        Exec("INSERT INTO CL_tblPRTypeList (PRTypeID, PRTypeName1, iPRType) VALUES ('BMT3', 'Thu khác', 1)")
+        Exec("INSERT INTO BM_tblCash (MRowID, BranchID, PeriodID) VALUES ('BMT1', 'CN01', '" & JS_PeriodID & "')")
+        Exec("INSERT INTO BM_tblCashDetail (MRowID, PRTypeID, BudgetAmt) VALUES ('BMT1', 'BMT3', 7654321)")
+        Dim screen = Session.Open("BM54")
+        Session.Enter(screen, "cmbPeriodID1", JS_PeriodID)
+        Session.Enter(screen, "cmbPeriodID2", JS_PeriodID)
+        Dim pivot = IO.Path.Combine(IO.Path.GetTempPath(), "BM_rptCashBudget.xlsx")
+        IO.File.Delete(pivot)
+        Session.Press(screen, "btnPivot")
+        Dim zip As Object = Reflection.Assembly.Load("System.IO.Compression.FileSystem, Version=4.0.0.0, Culture=neutral, PublicKeyToken=b77a5c561934e089").GetType("System.IO.Compression.ZipFile").GetMethod("OpenRead").Invoke(Nothing, {pivot})
+        Using sheet As New IO.StreamReader(CType(zip.GetEntry("xl/worksheets/sheet1.xml").Open(), IO.Stream))
+            Dim text = sheet.ReadToEnd()
+            Assert.Contains("Thu khác", text)
+            Assert.Contains("7654321", text)
+        End Using
+        zip.Dispose()
     End Sub
 End Class
