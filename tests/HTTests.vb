@@ -29,7 +29,8 @@ Public Class HTTests
     ' Shift HTT8 (08:00-12:00, 13:00-17:00, 8 hours, a day's work), paid rest shift HTTP; employees HTT1 and HTT2 of department HTTD
     ' on time pay; no sheets, scans or results.
     Private Shared Sub Rows()
-        For Each t In {"HT_tblTimeDetail", "HT_tblTime", "HT_tblMachineTime1", "HT_tblMachineWork", "HT_tblMaster", "HT_tblShiftDefault"}
+        For Each t In {"HT_tblTimeDetail", "HT_tblTime", "HT_tblMachineTime1", "HT_tblMachineWork", "HT_tblMaster", "HT_tblShiftDefault", "HT_tblTimeOver", "HT_tblTimeOverDetail",
+                       "HT_tblShiftVert", "HT_tblShiftVertDetail", "HT_tblItem", "HT_tblItemDetail", "HT_tblItemEmp", "HT_tblConvertSeries", "HT_tblSeniorDay", "HT_tblSeniorAdj"}
             Exec("DELETE FROM " & t)
         Next
         Exec("DELETE FROM HT_tblShiftList WHERE ShiftID LIKE 'HTT%'")
@@ -247,7 +248,6 @@ Public Class HTTests
     <Fact>
     Public Sub PieceImports_SpreadTheDayColumnsAndMakeTheGroupSheetWithItsStaff()
         Rows()
-        Exec("DELETE FROM HT_tblItemDetail") : Exec("DELETE FROM HT_tblItemEmp") : Exec("DELETE FROM HT_tblItem")
         Exec("INSERT IGNORE INTO CL_tblItemSeries (SeriesID, SeriesName1) VALUES ('HTTS', 'Dòng thử')")
         Dim z = "`z" & JS_OutputName & "_HT_tmpItem", days = String.Join(", ", Enumerable.Range(1, 31).Select(Function(i) "Day" & i.ToString("00") & " DECIMAL(18,2)"))
         Dim lines = "SELECT IFNULL(GROUP_CONCAT(h.MenuID, ':', d.EmpRowID, ':', DAY(IFNULL(d.WorkDate, h.WorkDate)), ':', d.QtyUM ORDER BY d.EmpRowID, d.WorkDate), '') FROM HT_tblItem h JOIN HT_tblItemDetail d ON d.MRowID = h.MRowID"
@@ -283,5 +283,43 @@ Public Class HTTests
         Session.Enter(screen, "nudWorkDay1", 22D)
         Session.Press(screen, "btnSave")
         Assert.Equal(period, CStr(Scalar("SELECT GROUP_CONCAT(PeriodID) FROM AD_tblPeriodList WHERE WorkDay1 = 22")))
+    End Sub
+    ' The reports on HT_rptBase (HT63-HT81) from a month's entries, opened in turn in one main window: a time sheet (HTT1 on HTT8 with an
+    ' overtime hour) and a paid day off (HTT2), overtime registered, a shift plan (HTTP where HTT1 worked HTT8), pieces of one's own and of a
+    ' group shared by hours (8:4), a series ratio of 2, a rate sheet, the leave days of HTT1's job title and an adjustment of 2 days.
+    <Fact>
+    Public Sub Reports_ShowTheRowsOfTheMonthsEntries()
+        Rows()
+        Dim d1 = "'" & Day1.ToString("yyyy-MM-dd") & "'", d2 = "'" & Day1.AddDays(1).ToString("yyyy-MM-dd") & "'"
+        Exec("INSERT IGNORE INTO CL_tblJobTitle (JobTitleID, JobTitleName1) VALUES ('HTTJ', 'Thợ')")
+        Exec("UPDATE HR_tblEmpJob SET JobTitleID = 'HTTJ' WHERE EmpRowID = 'HTT1'")
+        Exec("INSERT INTO HT_tblTime (MRowID, MenuID, DepartID, Date1, Date2) VALUES ('HTTR1', 'HTV', 'HTTD', " & d1 & ", " & d2 & "), ('HTTR2', 'HTA', 'HTTD', " & d1 & ", " & d2 & ")")
+        Exec("INSERT INTO HT_tblTimeDetail (MRowID, EmpRowID, ShiftID, WorkDate, WorkHour1, WorkHourT1) VALUES ('HTTR1', 'HTT1', 'HTT8', " & d1 & ", 9, 1), ('HTTR2', 'HTT2', 'HTTP', " & d2 & ", 8, 0)")
+        Exec("INSERT INTO HT_tblTimeOver (MRowID, MenuID, DepartID) VALUES ('HTTO', 'HTO', 'HTTD')")
+        Exec("INSERT INTO HT_tblTimeOverDetail (MRowID, EmpRowID, ShiftID, WorkDate, OverHour) VALUES ('HTTO', 'HTT1', 'HTT8', " & d1 & ", 2)")
+        Exec("INSERT INTO HT_tblShiftVert (MRowID, MenuID, DepartID, Date1, Date2) VALUES ('HTTW', 'HTW', 'HTTD', " & d1 & ", " & d2 & ")")
+        Exec("INSERT INTO HT_tblShiftVertDetail (MRowID, EmpRowID, WorkDate, ShiftID) VALUES ('HTTW', 'HTT1', " & d1 & ", 'HTTP'), ('HTTW', 'HTT2', " & d2 & ", 'HTTP')")
+        Exec("INSERT IGNORE INTO CL_tblItemSeries (SeriesID, SeriesName1) VALUES ('HTTS', 'Dòng thử')")
+        Exec("INSERT INTO HT_tblConvertSeries (SeriesID1, SeriesID2, Ratio) VALUES ('HTTS', 'HTTS2', 2)")
+        Exec("INSERT INTO HT_tblItem (MRowID, MenuID, DepartID, WorkDate, Date1) VALUES ('HTTI', 'HT22', 'HTTD', " & d1 & ", NULL), ('HTTG', 'HT24', 'HTTD', " & d1 & ", NULL), ('HTTP', 'HTP', 'HTTD', NULL, " & d1 & ")")
+        Exec("INSERT INTO HT_tblItemDetail (MRowID, EmpRowID, WorkDate, SeriesID, QtyUM, Price1) VALUES ('HTTI', 'HTT1', " & d1 & ", 'HTTS', 10, 0), ('HTTG', '', NULL, 'HTTS', 30, 0), ('HTTP', '', NULL, 'HTTS', 0, 1500)")
+        Exec("INSERT INTO HT_tblItemEmp (MRowID, EmpRowID, WorkHour, SkillRate) VALUES ('HTTG', 'HTT1', 8, 0), ('HTTG', 'HTT2', 4, 0), ('HTTP', 'HTT1', 0, 1.2)")
+        Exec("INSERT INTO HT_tblSeniorDay (JobTitleID, Month1, Month2, DayOff) VALUES ('HTTJ', 0, 999, 12)")
+        Exec("INSERT INTO HT_tblSeniorAdj (EmpID, YearID, DayAdj) VALUES ('HTT1', " & Day1.Year & ", 2)")
+        Dim main As Form = Nothing, seen As New List(Of String)
+        Dim cols = {"EmpID", "WorkHourT", "OverHour", "ShiftID", "OffDay2", "PlanShiftID", "QtyUM", "QtyConvert", "Price1", "SkillRate", "DayLeft"}
+        For Each code In {"HT63", "HT64", "HT65", "HT66", "HT67", "HT71", "HT73", "HT76", "HT77", "HT78", "HT79", "HT81"}
+            If main Is Nothing Then main = Session.Open(code).MdiParent Else Welvotro.AP.AP_Menu.MenuMdi(New JS_MenuAllow With {.MenuID = code})
+            Dim report = main.MdiChildren.Last(Function(f) f.Name.StartsWith("HT_rpt"))
+            Session.Press(report, "btnGrid")
+            Dim grid = Session.Find(Of GridView)(report, "dgbGrid")
+            seen.Add(code & ":" & String.Join(";", Enumerable.Range(0, grid.RowCount).Select(Function(i) String.Join(",", cols.Where(Function(c) grid.Columns(c) IsNot Nothing).Select(Function(c) c & "=" & CStr(grid.GetRowCellValue(i, c)))))))
+            report.Dispose()
+        Next
+        Assert.Equal({"HT63:EmpID=HTT1,WorkHourT=1.00,OverHour=2.00", "HT64:EmpID=HTT1,OverHour=2.00,ShiftID=HTT8", "HT65:EmpID=HTT1,ShiftID=HTTP;EmpID=HTT2,ShiftID=HTTP",
+                      "HT66:EmpID=HTT2,ShiftID=HTTP,OffDay2=1.0000", "HT67:EmpID=HTT1,WorkHourT=1.00,ShiftID=HTT8,PlanShiftID=HTTP",
+                      "HT71:EmpID=HTT1,QtyUM=30.0000;EmpID=HTT2,QtyUM=10.0000", "HT73:EmpID=HTT1,QtyUM=20.0000;EmpID=HTT1,QtyUM=10.0000;EmpID=HTT2,QtyUM=10.0000",
+                      "HT76:EmpID=HTT1,QtyUM=30.0000,QtyConvert=60.0000;EmpID=HTT2,QtyUM=10.0000,QtyConvert=20.0000", "HT77:QtyUM=40.0000", "HT78:Price1=1500.0000",
+                      "HT79:EmpID=HTT1,SkillRate=1.2000", "HT81:EmpID=HTT1,DayLeft=14.0000;EmpID=HTT2,DayLeft=-1.0000"}, seen)
     End Sub
 End Class
