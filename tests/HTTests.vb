@@ -3,7 +3,8 @@ Imports DevExpress.XtraGrid.Views.Grid
 ' HT's timekeeping: time sheets entered by day rows (HTV) saved and reopened, a line that another sheet already holds refused,
 ' the clock's scans fetched from an attendance server (a database on this server, as its server row names) and worked into days
 ' (HT31, HT39), the monthly totals (HT98) and the monthly time sheet (HT62) from the sheets' lines, and the shift list (HTS) with
-' the default shifts (HT42). Employees, the department and the scans are put in as rows.
+' the default shifts (HT42), the shift plan (HTW), overtime (HTO), HTH's day columns, piece rates (HTP), series ratios (HTCS), leave
+' adjustments and rules (HT58, HT59) and the reports on HT_rptBase (HT63-HT81). Employees, the department and the scans are put in as rows.
 <Collection("Program")>
 Public Class HTTests
     Private Shared Sub Exec(sql As String)
@@ -321,5 +322,111 @@ Public Class HTTests
                       "HT71:EmpID=HTT1,QtyUM=30.0000;EmpID=HTT2,QtyUM=10.0000", "HT73:EmpID=HTT1,QtyUM=20.0000;EmpID=HTT1,QtyUM=10.0000;EmpID=HTT2,QtyUM=10.0000",
                       "HT76:EmpID=HTT1,QtyUM=30.0000,QtyConvert=60.0000;EmpID=HTT2,QtyUM=10.0000,QtyConvert=20.0000", "HT77:QtyUM=40.0000", "HT78:Price1=1500.0000",
                       "HT79:EmpID=HTT1,SkillRate=1.2000", "HT81:EmpID=HTT1,DayLeft=14.0000;EmpID=HTT2,DayLeft=-1.0000"}, seen)
+    End Sub
+    ' The sheet that a screen's list shows with the memo given, after a reopen.
+    Private Shared Function Listed(code As String, memo As String) As Boolean
+        Dim grid = Session.Find(Of GridView)(Session.Open(code), "dgvList")
+        Return Enumerable.Range(0, grid.RowCount).Any(Function(i) CStr(grid.GetRowCellValue(i, "Memo1")) = memo)
+    End Function
+
+    ' HTW's plan of today and tomorrow (day columns yyyyMMdd; its list opens on the plans still running) saved a line a day, and HTO's overtime registered; both come back on their lists.
+    <Fact>
+    Public Sub ShiftPlanAndOvertime_SaveTheirLinesAndComeBackOnReopen()
+        Rows()
+        Dim today = JS_CurrentDate.Date
+        Dim sc = Session.Open("HTW")
+        Session.Press(sc, "btnAdd")
+        Session.Enter(sc, "slkDepartID", "HTTD") : Session.Enter(sc, "txtMemo1", "Lịch ca")
+        Session.Enter(sc, "cldDate1", today) : Session.Enter(sc, "cldDate2", today.AddDays(1))
+        Session.Press(sc, "btnRegrid")
+        With Session.Find(Of HT.HT_clsShiftVert)(sc, "List").DetailNew()
+            .Item("EmpRowID") = "HTT1" : .Item("TimeID") = "TG" : .Item(today.ToString("yyyyMMdd")) = "HTT8" : .Item(today.AddDays(1).ToString("yyyyMMdd")) = "HTTP"
+        End With
+        Session.Press(sc, "btnSave")
+        Assert.Equal("HTT1:" & today.Day & ":HTT8,HTT1:" & today.AddDays(1).Day & ":HTTP", CStr(Scalar("SELECT GROUP_CONCAT(d.EmpRowID, ':', DAY(d.WorkDate), ':', d.ShiftID ORDER BY d.WorkDate) " &
+            "FROM HT_tblShiftVert h JOIN HT_tblShiftVertDetail d ON d.MRowID = h.MRowID WHERE h.Memo1 = 'Lịch ca'")))
+        Assert.True(Listed("HTW", "Lịch ca"))
+
+        sc = Session.Open("HTO")
+        Session.Press(sc, "btnAdd")
+        Session.Enter(sc, "slkDepartID", "HTTD") : Session.Enter(sc, "txtMemo1", "Tăng ca")
+        With Session.Find(Of HT.HT_clsTimeOver)(sc, "List").EmpNew()
+            .Item("EmpRowID") = "HTT1" : .Item("ShiftID") = "HTT8" : .Item("WorkDate") = Day1 : .Item("Date1") = Day1.AddHours(17) : .Item("Date2") = Day1.AddHours(19) : .Item("OverHour") = 2D
+        End With
+        Session.Press(sc, "btnSave")
+        Assert.Equal("HTT1:2.00", CStr(Scalar("SELECT GROUP_CONCAT(d.EmpRowID, ':', d.OverHour) FROM HT_tblTimeOver h JOIN HT_tblTimeOverDetail d ON d.MRowID = h.MRowID WHERE h.Memo1 = 'Tăng ca'")))
+        Assert.True(Listed("HTO", "Tăng ca"))
+    End Sub
+
+    ' HTH's line of day columns (Day01, Day02 of the month) becomes a time line a day with hours.
+    <Fact>
+    Public Sub TimeHori_SpreadsItsDayColumnsIntoADayLineEach()
+        Rows()
+        Dim sc = Session.Open("HTH")
+        Session.Press(sc, "btnAdd")
+        Session.Enter(sc, "slkDepartID", "HTTD") : Session.Enter(sc, "txtMemo1", "Ngang")
+        With Session.Find(Of HT.HT_clsTimeHori)(sc, "List").DetailNew()
+            .Item("EmpRowID") = "HTT1" : .Item("ShiftID") = "HTT8" : .Item("TimeID") = "TG" : .Item("Day01") = 8D : .Item("Day02") = 6D
+        End With
+        Session.Press(sc, "btnSave")
+        Assert.Equal("HTH:1:8.00,HTH:2:6.00", CStr(Scalar("SELECT GROUP_CONCAT(h.MenuID, ':', DAY(d.WorkDate), ':', d.WorkHour1 ORDER BY d.WorkDate) FROM HT_tblTime h JOIN HT_tblTimeDetail d ON d.MRowID = h.MRowID")))
+        Assert.True(Listed("HTH", "Ngang"))
+    End Sub
+
+    ' HTP's rate on a series takes the series' unit when the series is picked in the grid, and saves with the staff it is for.
+    <Fact>
+    Public Sub ItemPrice_SavesARateInTheSeriesUnitWithItsStaff()
+        Rows()
+        Exec("INSERT IGNORE INTO CL_tblItemUM (UMID, UMName1) VALUES ('HTTU', 'Cái')") : JS_dtUnit = Nothing
+        Exec("INSERT INTO CL_tblItemSeries (SeriesID, SeriesName1, UMID) VALUES ('HTTS', 'Dòng thử', 'HTTU') ON DUPLICATE KEY UPDATE UMID = 'HTTU'")
+        Dim sc = Session.Open("HTP")
+        Session.Press(sc, "btnAdd")
+        Session.Enter(sc, "txtMemo1", "Đơn giá") : Session.Enter(sc, "cmbApplyID", "M01")
+        Dim list = Session.Find(Of HT.HT_clsItemPrice)(sc, "List")
+        list.ItemNew()
+        Dim items = Session.Find(Of GridView)(sc, "dgvItem")
+        items.SetRowCellValue(0, "SeriesID", "HTTS") : items.SetRowCellValue(0, "Price1", 1500D)
+        list.EmpNew()("EmpRowID") = "HTT1"
+        Session.Press(sc, "btnSave")
+        Assert.Equal("HTP:HTTS:HTTU:1500.0000|HTT1", CStr(Scalar("SELECT CONCAT(h.MenuID, ':', d.SeriesID, ':', d.UMID, ':', d.Price1, '|', (SELECT GROUP_CONCAT(e.EmpRowID) FROM HT_tblItemEmp e WHERE e.MRowID = h.MRowID)) " &
+            "FROM HT_tblItem h JOIN HT_tblItemDetail d ON d.MRowID = h.MRowID")))
+        Assert.True(Listed("HTP", "Đơn giá"))
+    End Sub
+
+    ' HTCS's ratio of a series, HT58's leave adjustment and HT59's leave rules of a job title, each saved from its grid and read back.
+    <Fact>
+    Public Sub RatioLeaveAdjustmentAndLeaveRules_SaveFromTheirGrids()
+        Rows()
+        Exec("INSERT IGNORE INTO CL_tblItemSeries (SeriesID, SeriesName1) VALUES ('HTTS', 'Dòng thử'), ('HTTS2', 'Dòng hai')")
+        Exec("INSERT IGNORE INTO CL_tblJobTitle (JobTitleID, JobTitleName1) VALUES ('HTTJ', 'Thợ')")
+        Dim sc = Session.Open("HTCS")
+        Session.Find(Of JS_FindBar)(sc, "JS_FindBar1").Find()
+        Session.Press(sc, "btnEdit")
+        Dim series = CType(Session.Find(Of Object)(sc, "ListData"), DataTable).Rows.Cast(Of DataRow).Single(Function(x) CStr(x("SeriesID1")) = "HTTS")
+        series("SeriesID2") = "HTTS2" : series("Ratio") = 1.5D
+        Session.Press(sc, "btnSave")
+        Assert.Equal("HTTS:HTTS2:1.500000", CStr(Scalar("SELECT GROUP_CONCAT(SeriesID1, ':', SeriesID2, ':', Ratio) FROM HT_tblConvertSeries")))
+
+        For Each pass In {1, 2}
+            sc = Session.Open("HT58")
+            Session.Find(Of JS_FindBar)(sc, "JS_FindBar1").Find()
+            Dim adj = CType(Session.Find(Of Object)(sc, "ListData"), DataTable)
+            If pass = 2 Then Assert.Equal("HTT1:3.0000", String.Join(",", adj.Rows.Cast(Of DataRow).Select(Function(r) r("EmpID") & ":" & r("DayAdj")))) : Exit For
+            Dim r1 = adj.NewRow() : r1("EmpID") = "HTT1" : r1("YearID") = Day1.Year : r1("DayAdj") = 3D : adj.Rows.Add(r1)
+            Session.Press(sc, "btnSave")
+        Next
+
+        For Each pass In {1, 2}
+            sc = Session.Open("HT59")
+            Dim grid = Session.Find(Of GridView)(sc, "dgvList")
+            grid.FocusedRowHandle = Enumerable.Range(0, grid.RowCount).Single(Function(i) CStr(grid.GetRowCellValue(i, "JobTitleID")) = "HTTJ")
+            Application.DoEvents()
+            Dim rules = Session.Find(Of HT.HT_clsSeniorDay)(sc, "List")
+            If pass = 2 Then Assert.Equal("0-12:12.00,13-999:14.00", String.Join(",", rules.DetailData.Rows.Cast(Of DataRow).Select(Function(r) r("Month1") & "-" & r("Month2") & ":" & r("DayOff")))) : Exit For
+            Session.Press(sc, "btnEdit")
+            With rules.DetailNew() : .Item("Month1") = 0 : .Item("Month2") = 12 : .Item("DayOff") = 12 : End With
+            With rules.DetailNew() : .Item("Month1") = 13 : .Item("Month2") = 999 : .Item("DayOff") = 14 : End With
+            Session.Press(sc, "btnSave")
+        Next
     End Sub
 End Class

@@ -136,7 +136,7 @@ CREATE PROCEDURE HT_spItem_Out()
 BEGIN
     SELECT d.RowID, d.EmpRowID, IFNULL(e.EmpID, '') AS EmpID, IFNULL(e.EmpName, '') AS EmpName, d.WorkDate, d.MachineID, '' AS MachineName1,
            d.SeriesID, IFNULL(s.SeriesName1, '') AS SeriesName1, d.ItemID, IFNULL(i.ItemName1, '') AS ItemName1, d.StepID, '' AS StepName1,
-           d.UMID, d.UMID AS UMID1, d.QtyUM, d.Price1, d.Price2, d.Price3, d.IsNoTime, d.IsNorm, d.Remark, '' AS CheckText, '' AS PrintID
+           d.UMID, d.UMID AS UMID1, d.UMID AS UMID2, d.UMID AS UMID3, 0 AS iItem, d.QtyUM, d.Price1, d.Price2, d.Price3, d.IsNoTime, d.IsNorm, d.Remark, '' AS CheckText, '' AS PrintID
       FROM HT_tmpItem d LEFT JOIN HR_tblEmpList e ON e.EmpRowID = d.EmpRowID LEFT JOIN CL_tblItemSeries s ON s.SeriesID = d.SeriesID
       LEFT JOIN CL_tblItemList i ON i.ItemID = d.ItemID
      ORDER BY e.EmpID, d.WorkDate, d.RowID;

@@ -26,10 +26,10 @@ CREATE TABLE HT_tblShiftVertDetail (
     WorkDate  DATE         NOT NULL,
     ShiftID   VARCHAR(20)  NOT NULL DEFAULT '',
     TimeID    VARCHAR(10)  NOT NULL DEFAULT '',
-    iWork     TINYINT      NOT NULL DEFAULT 1,
+    iWork     TINYINT UNSIGNED NOT NULL DEFAULT 1,
     Remark    VARCHAR(250) NOT NULL DEFAULT '',
-    iGroup    TINYINT      NOT NULL DEFAULT 0,
-    iRow      TINYINT      NOT NULL DEFAULT 0,
+    iGroup    TINYINT UNSIGNED NOT NULL DEFAULT 0,
+    iRow      TINYINT UNSIGNED NOT NULL DEFAULT 0,
     KEY (MRowID), KEY (SessionID), KEY (EmpRowID, WorkDate)
 );
 
@@ -153,7 +153,7 @@ BEGIN
     DECLARE d DATE DEFAULT Date1;
     CALL HR_spEmpList_OnDate(IFNULL(Date2, CURDATE()));
     DROP TEMPORARY TABLE IF EXISTS HT_tmpPlan;
-    CREATE TEMPORARY TABLE HT_tmpPlan (EmpRowID VARCHAR(20), TimeID VARCHAR(10), iWork TINYINT, Remark VARCHAR(250), iGroup TINYINT, iRow TINYINT, WorkDate DATE, ShiftID VARCHAR(20));
+    CREATE TEMPORARY TABLE HT_tmpPlan (EmpRowID VARCHAR(20), TimeID VARCHAR(10), iWork TINYINT UNSIGNED, Remark VARCHAR(250), iGroup TINYINT UNSIGNED, iRow TINYINT UNSIGNED, WorkDate DATE, ShiftID VARCHAR(20));
     WHILE d <= Date2 DO
         INSERT INTO HT_tmpPlan SELECT t.EmpRowID, IF(HT_fnSalaryID(t.EmpRowID, d) = 'SP', 'SP', 'TG'), 1, '', 0, 0, d, IFNULL(f.ShiftID, '')
           FROM HR_tmpEmp t LEFT JOIN HT_tblShiftDefault f ON f.EmpRowID = t.EmpRowID WHERE t.IsQuited = 0 AND t.DepartID3 = IFNULL(DepartID, '');
@@ -181,7 +181,7 @@ CREATE PROCEDURE HT_spShiftVertDetail_ImpH(IN Date1 DATE, IN Date2 DATE, IN Outp
 BEGIN
     DECLARE d DATE DEFAULT Date1;
     DROP TEMPORARY TABLE IF EXISTS HT_tmpPlan;
-    CREATE TEMPORARY TABLE HT_tmpPlan (EmpRowID VARCHAR(20), TimeID VARCHAR(10), iWork TINYINT, Remark VARCHAR(250), iGroup TINYINT, iRow TINYINT, WorkDate DATE, ShiftID VARCHAR(20));
+    CREATE TEMPORARY TABLE HT_tmpPlan (EmpRowID VARCHAR(20), TimeID VARCHAR(10), iWork TINYINT UNSIGNED, Remark VARCHAR(250), iGroup TINYINT UNSIGNED, iRow TINYINT UNSIGNED, WorkDate DATE, ShiftID VARCHAR(20));
     WHILE d <= Date2 DO
         SET @HT_sql = CONCAT('INSERT INTO HT_tmpPlan SELECT e.EmpRowID, IFNULL(s.TimeID, ''TG''), 1, '''', 0, 0, ?, IFNULL(s.Day', DATE_FORMAT(d, '%d'), ', '''') ',
                              'FROM `z', REPLACE(OutputName, '`', ''), '_HT_tmpShiftHori` s JOIN HR_tblEmpList e ON e.EmpID = s.EmpID');
