@@ -4,7 +4,7 @@ Imports DevExpress.XtraGrid.Views.Grid
 ' the clock's scans fetched from an attendance server (a database on this server, as its server row names) and worked into days
 ' (HT31, HT39), the monthly totals (HT98) and the monthly time sheet (HT62) from the sheets' lines, and the shift list (HTS) with
 ' the default shifts (HT42), the shift plan (HTW), overtime (HTO), HTH's day columns, piece rates (HTP), series ratios (HTCS), leave
-' adjustments and rules (HT58, HT59) and the reports on HT_rptBase (HT63-HT81). Employees, the department and the scans are put in as rows.
+' adjustments and rules (HT58, HT59), HT35's corrected scans and the reports (HT61, HT68, HT72, HT63-HT81). Employees, the department and the scans are put in as rows.
 <Collection("Program")>
 Public Class HTTests
     Private Shared Sub Exec(sql As String)
@@ -285,7 +285,8 @@ Public Class HTTests
         Session.Press(screen, "btnSave")
         Assert.Equal(period, CStr(Scalar("SELECT GROUP_CONCAT(PeriodID) FROM AD_tblPeriodList WHERE WorkDay1 = 22")))
     End Sub
-    ' The reports on HT_rptBase (HT63-HT81) from a month's entries, opened in turn in one main window: a time sheet (HTT1 on HTT8 with an
+    ' The time reports (HT61, HT68, HT72) and those on HT_rptBase (HT63-HT81) from a month's entries, opened in turn in one main window: the
+    ' clock's day (HTT1 7.5 hours, 30 minutes late), a time sheet (HTT1 on HTT8 with an
     ' overtime hour) and a paid day off (HTT2), overtime registered, a shift plan (HTTP where HTT1 worked HTT8), pieces of one's own and of a
     ' group shared by hours (8:4), a series ratio of 2, a rate sheet, the leave days of HTT1's job title and an adjustment of 2 days.
     <Fact>
@@ -307,9 +308,10 @@ Public Class HTTests
         Exec("INSERT INTO HT_tblItemEmp (MRowID, EmpRowID, WorkHour, SkillRate) VALUES ('HTTG', 'HTT1', 8, 0), ('HTTG', 'HTT2', 4, 0), ('HTTP', 'HTT1', 0, 1.2)")
         Exec("INSERT INTO HT_tblSeniorDay (JobTitleID, Month1, Month2, DayOff) VALUES ('HTTJ', 0, 999, 12)")
         Exec("INSERT INTO HT_tblSeniorAdj (EmpID, YearID, DayAdj) VALUES ('HTT1', " & Day1.Year & ", 2)")
+        Exec("INSERT INTO HT_tblMachineWork (EmpRowID, WorkDate, ShiftID, ScanCount, WorkHour, LateMin) VALUES ('HTT1', " & d1 & ", 'HTT8', 2, 7.5, 30)")
         Dim main As Form = Nothing, seen As New List(Of String)
-        Dim cols = {"EmpID", "WorkHourT", "OverHour", "ShiftID", "OffDay2", "PlanShiftID", "QtyUM", "QtyConvert", "Price1", "SkillRate", "DayLeft"}
-        For Each code In {"HT63", "HT64", "HT65", "HT66", "HT67", "HT71", "HT73", "HT76", "HT77", "HT78", "HT79", "HT81"}
+        Dim cols = {"EmpID", "WorkHourT", "OverHour", "ShiftID", "OffDay2", "PlanShiftID", "QtyUM", "QtyConvert", "Price1", "SkillRate", "DayLeft", "LateMin", "WorkHour"}
+        For Each code In {"HT61", "HT68", "HT72", "HT63", "HT64", "HT65", "HT66", "HT67", "HT71", "HT73", "HT76", "HT77", "HT78", "HT79", "HT81"}
             If main Is Nothing Then main = Session.Open(code).MdiParent Else Welvotro.AP.AP_Menu.MenuMdi(New JS_MenuAllow With {.MenuID = code})
             Dim report = main.MdiChildren.Last(Function(f) f.Name.StartsWith("HT_rpt"))
             Session.Press(report, "btnGrid")
@@ -317,11 +319,21 @@ Public Class HTTests
             seen.Add(code & ":" & String.Join(";", Enumerable.Range(0, grid.RowCount).Select(Function(i) String.Join(",", cols.Where(Function(c) grid.Columns(c) IsNot Nothing).Select(Function(c) c & "=" & CStr(grid.GetRowCellValue(i, c)))))))
             report.Dispose()
         Next
-        Assert.Equal({"HT63:EmpID=HTT1,WorkHourT=1.00,OverHour=2.00", "HT64:EmpID=HTT1,OverHour=2.00,ShiftID=HTT8", "HT65:EmpID=HTT1,ShiftID=HTTP;EmpID=HTT2,ShiftID=HTTP",
-                      "HT66:EmpID=HTT2,ShiftID=HTTP,OffDay2=1.0000", "HT67:EmpID=HTT1,WorkHourT=1.00,ShiftID=HTT8,PlanShiftID=HTTP",
-                      "HT71:EmpID=HTT1,QtyUM=30.0000;EmpID=HTT2,QtyUM=10.0000", "HT73:EmpID=HTT1,QtyUM=20.0000;EmpID=HTT1,QtyUM=10.0000;EmpID=HTT2,QtyUM=10.0000",
-                      "HT76:EmpID=HTT1,QtyUM=30.0000,QtyConvert=60.0000;EmpID=HTT2,QtyUM=10.0000,QtyConvert=20.0000", "HT77:QtyUM=40.0000", "HT78:Price1=1500.0000",
-                      "HT79:EmpID=HTT1,SkillRate=1.2000", "HT81:EmpID=HTT1,DayLeft=14.0000;EmpID=HTT2,DayLeft=-1.0000"}, seen)
+        Assert.Equal({"HT61:EmpID=HTT1,WorkHourT=1.00,ShiftID=HTT8,OffDay2=0.0000;EmpID=HTT2,WorkHourT=0.00,ShiftID=HTTP,OffDay2=1.0000",
+                      "HT68:EmpID=HTT1,ShiftID=HTT8,LateMin=30",
+                      "HT72:EmpID=HTT1,WorkHourT=0.00,ShiftID=HTT8,LateMin=30,WorkHour=7.50",
+                      "HT63:EmpID=HTT1,WorkHourT=1.00,OverHour=2.00",
+                      "HT64:EmpID=HTT1,OverHour=2.00,ShiftID=HTT8",
+                      "HT65:EmpID=HTT1,ShiftID=HTTP;EmpID=HTT2,ShiftID=HTTP",
+                      "HT66:EmpID=HTT2,ShiftID=HTTP,OffDay2=1.0000",
+                      "HT67:EmpID=HTT1,WorkHourT=1.00,ShiftID=HTT8,PlanShiftID=HTTP,WorkHour=9.00",
+                      "HT71:EmpID=HTT1,QtyUM=30.0000;EmpID=HTT2,QtyUM=10.0000",
+                      "HT73:EmpID=HTT1,QtyUM=20.0000;EmpID=HTT1,QtyUM=10.0000;EmpID=HTT2,QtyUM=10.0000",
+                      "HT76:EmpID=HTT1,QtyUM=30.0000,QtyConvert=60.0000;EmpID=HTT2,QtyUM=10.0000,QtyConvert=20.0000",
+                      "HT77:QtyUM=40.0000",
+                      "HT78:Price1=1500.0000",
+                      "HT79:EmpID=HTT1,SkillRate=1.2000",
+                      "HT81:EmpID=HTT1,DayLeft=14.0000;EmpID=HTT2,DayLeft=-1.0000"}, seen)
     End Sub
     ' The sheet that a screen's list shows with the memo given, after a reopen.
     Private Shared Function Listed(code As String, memo As String) As Boolean
@@ -428,5 +440,20 @@ Public Class HTTests
             With rules.DetailNew() : .Item("Month1") = 13 : .Item("Month2") = 999 : .Item("DayOff") = 14 : End With
             Session.Press(sc, "btnSave")
         Next
+    End Sub
+    ' HT35's scans of an employee found and corrected in their grid: a shift picked gives its hours, and hours worked entered fix the scan (IsFixed).
+    <Fact>
+    Public Sub MachineTimeEdit_FixesAScanGivenItsHours()
+        Rows()
+        Exec("INSERT INTO HT_tblMachineTime1 (EmpID, ScanTime, WorkDate) VALUES ('HTT1', '" & Day1.AddHours(8).ToString("yyyy-MM-dd HH:mm") & "', '" & Day1.ToString("yyyy-MM-dd") & "')")
+        Dim sc = Session.Open("HT35")
+        Dim find = Session.Find(Of JS_FindBar)(sc, "JS_FindBar1"), by = Session.Find(Of GridView)(find, "dgvList")
+        by.SetRowCellValue(Enumerable.Range(0, by.RowCount).First(Function(i) CStr(by.GetRowCellValue(i, "DataFind")) = "EmpID"), "DataValue", "HTT1")
+        find.Find()
+        Session.Press(sc, "btnEdit")
+        Dim grid = Session.Find(Of GridView)(sc, "dgvList")
+        grid.SetRowCellValue(0, "ShiftID", "HTT8") : grid.SetRowCellValue(0, "WorkHour", 7.5D)
+        Session.Press(sc, "btnSave")
+        Assert.Equal("HTT8:7.50:1", CStr(Scalar("SELECT GROUP_CONCAT(ShiftID, ':', WorkHour, ':', IsFixed) FROM HT_tblMachineTime1")))
     End Sub
 End Class
