@@ -3,7 +3,8 @@ Imports DevExpress.XtraGrid.Views.Grid
 ' HT's timekeeping: time sheets entered by day rows (HTV) saved and reopened, a line that another sheet already holds refused,
 ' the clock's scans fetched from an attendance server (a database on this server, as its server row names) and worked into days
 ' (HT31, HT39), the monthly totals (HT98) and the monthly time sheet (HT62) from the sheets' lines, and the shift list (HTS) with
-' the default shifts (HT42). Employees, the department and the scans are put in as rows.
+' the default shifts (HT42), the shift plan (HTW), overtime (HTO), HTH's day columns, piece rates (HTP), series ratios (HTCS), leave
+' adjustments and rules (HT58, HT59), HT35's corrected scans and the reports (HT61, HT68, HT72, HT63-HT81). Employees, the department and the scans are put in as rows.
 <Collection("Program")>
 Public Class HTTests
     Private Shared Sub Exec(sql As String)
@@ -29,7 +30,8 @@ Public Class HTTests
     ' Shift HTT8 (08:00-12:00, 13:00-17:00, 8 hours, a day's work), paid rest shift HTTP; employees HTT1 and HTT2 of department HTTD
     ' on time pay; no sheets, scans or results.
     Private Shared Sub Rows()
-        For Each t In {"HT_tblTimeDetail", "HT_tblTime", "HT_tblMachineTime1", "HT_tblMachineWork", "HT_tblMaster", "HT_tblShiftDefault"}
+        For Each t In {"HT_tblTimeDetail", "HT_tblTime", "HT_tblMachineTime1", "HT_tblMachineWork", "HT_tblMaster", "HT_tblShiftDefault", "HT_tblTimeOver", "HT_tblTimeOverDetail",
+                       "HT_tblShiftVert", "HT_tblShiftVertDetail", "HT_tblItem", "HT_tblItemDetail", "HT_tblItemEmp", "HT_tblConvertSeries", "HT_tblSeniorDay", "HT_tblSeniorAdj"}
             Exec("DELETE FROM " & t)
         Next
         Exec("DELETE FROM HT_tblShiftList WHERE ShiftID LIKE 'HTT%'")
@@ -247,7 +249,6 @@ Public Class HTTests
     <Fact>
     Public Sub PieceImports_SpreadTheDayColumnsAndMakeTheGroupSheetWithItsStaff()
         Rows()
-        Exec("DELETE FROM HT_tblItemDetail") : Exec("DELETE FROM HT_tblItemEmp") : Exec("DELETE FROM HT_tblItem")
         Exec("INSERT IGNORE INTO CL_tblItemSeries (SeriesID, SeriesName1) VALUES ('HTTS', 'Dòng thử')")
         Dim z = "`z" & JS_OutputName & "_HT_tmpItem", days = String.Join(", ", Enumerable.Range(1, 31).Select(Function(i) "Day" & i.ToString("00") & " DECIMAL(18,2)"))
         Dim lines = "SELECT IFNULL(GROUP_CONCAT(h.MenuID, ':', d.EmpRowID, ':', DAY(IFNULL(d.WorkDate, h.WorkDate)), ':', d.QtyUM ORDER BY d.EmpRowID, d.WorkDate), '') FROM HT_tblItem h JOIN HT_tblItemDetail d ON d.MRowID = h.MRowID"
@@ -283,5 +284,176 @@ Public Class HTTests
         Session.Enter(screen, "nudWorkDay1", 22D)
         Session.Press(screen, "btnSave")
         Assert.Equal(period, CStr(Scalar("SELECT GROUP_CONCAT(PeriodID) FROM AD_tblPeriodList WHERE WorkDay1 = 22")))
+    End Sub
+    ' The time reports (HT61, HT68, HT72) and those on HT_rptBase (HT63-HT81) from a month's entries, opened in turn in one main window: the
+    ' clock's day (HTT1 7.5 hours, 30 minutes late), a time sheet (HTT1 on HTT8 with an
+    ' overtime hour) and a paid day off (HTT2), overtime registered, a shift plan (HTTP where HTT1 worked HTT8), pieces of one's own and of a
+    ' group shared by hours (8:4), a series ratio of 2, a rate sheet, the leave days of HTT1's job title and an adjustment of 2 days.
+    <Fact>
+    Public Sub Reports_ShowTheRowsOfTheMonthsEntries()
+        Rows()
+        Dim d1 = "'" & Day1.ToString("yyyy-MM-dd") & "'", d2 = "'" & Day1.AddDays(1).ToString("yyyy-MM-dd") & "'"
+        Exec("INSERT IGNORE INTO CL_tblJobTitle (JobTitleID, JobTitleName1) VALUES ('HTTJ', 'Thợ')")
+        Exec("UPDATE HR_tblEmpJob SET JobTitleID = 'HTTJ' WHERE EmpRowID = 'HTT1'")
+        Exec("INSERT INTO HT_tblTime (MRowID, MenuID, DepartID, Date1, Date2) VALUES ('HTTR1', 'HTV', 'HTTD', " & d1 & ", " & d2 & "), ('HTTR2', 'HTA', 'HTTD', " & d1 & ", " & d2 & ")")
+        Exec("INSERT INTO HT_tblTimeDetail (MRowID, EmpRowID, ShiftID, WorkDate, WorkHour1, WorkHourT1) VALUES ('HTTR1', 'HTT1', 'HTT8', " & d1 & ", 9, 1), ('HTTR2', 'HTT2', 'HTTP', " & d2 & ", 8, 0)")
+        Exec("INSERT INTO HT_tblTimeOver (MRowID, MenuID, DepartID) VALUES ('HTTO', 'HTO', 'HTTD')")
+        Exec("INSERT INTO HT_tblTimeOverDetail (MRowID, EmpRowID, ShiftID, WorkDate, OverHour) VALUES ('HTTO', 'HTT1', 'HTT8', " & d1 & ", 2)")
+        Exec("INSERT INTO HT_tblShiftVert (MRowID, MenuID, DepartID, Date1, Date2) VALUES ('HTTW', 'HTW', 'HTTD', " & d1 & ", " & d2 & ")")
+        Exec("INSERT INTO HT_tblShiftVertDetail (MRowID, EmpRowID, WorkDate, ShiftID) VALUES ('HTTW', 'HTT1', " & d1 & ", 'HTTP'), ('HTTW', 'HTT2', " & d2 & ", 'HTTP')")
+        Exec("INSERT IGNORE INTO CL_tblItemSeries (SeriesID, SeriesName1) VALUES ('HTTS', 'Dòng thử')")
+        Exec("INSERT INTO HT_tblConvertSeries (SeriesID1, SeriesID2, Ratio) VALUES ('HTTS', 'HTTS2', 2)")
+        Exec("INSERT INTO HT_tblItem (MRowID, MenuID, DepartID, WorkDate, Date1) VALUES ('HTTI', 'HT22', 'HTTD', " & d1 & ", NULL), ('HTTG', 'HT24', 'HTTD', " & d1 & ", NULL), ('HTTP', 'HTP', 'HTTD', NULL, " & d1 & ")")
+        Exec("INSERT INTO HT_tblItemDetail (MRowID, EmpRowID, WorkDate, SeriesID, QtyUM, Price1) VALUES ('HTTI', 'HTT1', " & d1 & ", 'HTTS', 10, 0), ('HTTG', '', NULL, 'HTTS', 30, 0), ('HTTP', '', NULL, 'HTTS', 0, 1500)")
+        Exec("INSERT INTO HT_tblItemEmp (MRowID, EmpRowID, WorkHour, SkillRate) VALUES ('HTTG', 'HTT1', 8, 0), ('HTTG', 'HTT2', 4, 0), ('HTTP', 'HTT1', 0, 1.2)")
+        Exec("INSERT INTO HT_tblSeniorDay (JobTitleID, Month1, Month2, DayOff) VALUES ('HTTJ', 0, 999, 12)")
+        Exec("INSERT INTO HT_tblSeniorAdj (EmpID, YearID, DayAdj) VALUES ('HTT1', " & Day1.Year & ", 2)")
+        Exec("INSERT INTO HT_tblMachineWork (EmpRowID, WorkDate, ShiftID, ScanCount, WorkHour, LateMin) VALUES ('HTT1', " & d1 & ", 'HTT8', 2, 7.5, 30)")
+        Dim main As Form = Nothing, seen As New List(Of String)
+        Dim cols = {"EmpID", "WorkHourT", "OverHour", "ShiftID", "OffDay2", "PlanShiftID", "QtyUM", "QtyConvert", "Price1", "SkillRate", "DayLeft", "LateMin", "WorkHour"}
+        For Each code In {"HT61", "HT68", "HT72", "HT63", "HT64", "HT65", "HT66", "HT67", "HT71", "HT73", "HT76", "HT77", "HT78", "HT79", "HT81"}
+            If main Is Nothing Then main = Session.Open(code).MdiParent Else Welvotro.AP.AP_Menu.MenuMdi(New JS_MenuAllow With {.MenuID = code})
+            Dim report = main.MdiChildren.Last(Function(f) f.Name.StartsWith("HT_rpt"))
+            Session.Press(report, "btnGrid")
+            Dim grid = Session.Find(Of GridView)(report, "dgbGrid")
+            seen.Add(code & ":" & String.Join(";", Enumerable.Range(0, grid.RowCount).Select(Function(i) String.Join(",", cols.Where(Function(c) grid.Columns(c) IsNot Nothing).Select(Function(c) c & "=" & CStr(grid.GetRowCellValue(i, c)))))))
+            report.Dispose()
+        Next
+        Assert.Equal({"HT61:EmpID=HTT1,WorkHourT=1.00,ShiftID=HTT8,OffDay2=0.0000;EmpID=HTT2,WorkHourT=0.00,ShiftID=HTTP,OffDay2=1.0000",
+                      "HT68:EmpID=HTT1,ShiftID=HTT8,LateMin=30",
+                      "HT72:EmpID=HTT1,WorkHourT=0.00,ShiftID=HTT8,LateMin=30,WorkHour=7.50",
+                      "HT63:EmpID=HTT1,WorkHourT=1.00,OverHour=2.00",
+                      "HT64:EmpID=HTT1,OverHour=2.00,ShiftID=HTT8",
+                      "HT65:EmpID=HTT1,ShiftID=HTTP;EmpID=HTT2,ShiftID=HTTP",
+                      "HT66:EmpID=HTT2,ShiftID=HTTP,OffDay2=1.0000",
+                      "HT67:EmpID=HTT1,WorkHourT=1.00,ShiftID=HTT8,PlanShiftID=HTTP,WorkHour=9.00",
+                      "HT71:EmpID=HTT1,QtyUM=30.0000;EmpID=HTT2,QtyUM=10.0000",
+                      "HT73:EmpID=HTT1,QtyUM=20.0000;EmpID=HTT1,QtyUM=10.0000;EmpID=HTT2,QtyUM=10.0000",
+                      "HT76:EmpID=HTT1,QtyUM=30.0000,QtyConvert=60.0000;EmpID=HTT2,QtyUM=10.0000,QtyConvert=20.0000",
+                      "HT77:QtyUM=40.0000",
+                      "HT78:Price1=1500.0000",
+                      "HT79:EmpID=HTT1,SkillRate=1.2000",
+                      "HT81:EmpID=HTT1,DayLeft=14.0000;EmpID=HTT2,DayLeft=-1.0000"}, seen)
+    End Sub
+    ' The sheet that a screen's list shows with the memo given, after a reopen.
+    Private Shared Function Listed(code As String, memo As String) As Boolean
+        Dim grid = Session.Find(Of GridView)(Session.Open(code), "dgvList")
+        Return Enumerable.Range(0, grid.RowCount).Any(Function(i) CStr(grid.GetRowCellValue(i, "Memo1")) = memo)
+    End Function
+
+    ' HTW's plan of today and tomorrow (day columns yyyyMMdd; its list opens on the plans still running) saved a line a day, and HTO's overtime registered; both come back on their lists.
+    <Fact>
+    Public Sub ShiftPlanAndOvertime_SaveTheirLinesAndComeBackOnReopen()
+        Rows()
+        Dim today = JS_CurrentDate.Date
+        Dim sc = Session.Open("HTW")
+        Session.Press(sc, "btnAdd")
+        Session.Enter(sc, "slkDepartID", "HTTD") : Session.Enter(sc, "txtMemo1", "Lịch ca")
+        Session.Enter(sc, "cldDate1", today) : Session.Enter(sc, "cldDate2", today.AddDays(1))
+        Session.Press(sc, "btnRegrid")
+        With Session.Find(Of HT.HT_clsShiftVert)(sc, "List").DetailNew()
+            .Item("EmpRowID") = "HTT1" : .Item("TimeID") = "TG" : .Item(today.ToString("yyyyMMdd")) = "HTT8" : .Item(today.AddDays(1).ToString("yyyyMMdd")) = "HTTP"
+        End With
+        Session.Press(sc, "btnSave")
+        Assert.Equal("HTT1:" & today.Day & ":HTT8,HTT1:" & today.AddDays(1).Day & ":HTTP", CStr(Scalar("SELECT GROUP_CONCAT(d.EmpRowID, ':', DAY(d.WorkDate), ':', d.ShiftID ORDER BY d.WorkDate) " &
+            "FROM HT_tblShiftVert h JOIN HT_tblShiftVertDetail d ON d.MRowID = h.MRowID WHERE h.Memo1 = 'Lịch ca'")))
+        Assert.True(Listed("HTW", "Lịch ca"))
+
+        sc = Session.Open("HTO")
+        Session.Press(sc, "btnAdd")
+        Session.Enter(sc, "slkDepartID", "HTTD") : Session.Enter(sc, "txtMemo1", "Tăng ca")
+        With Session.Find(Of HT.HT_clsTimeOver)(sc, "List").EmpNew()
+            .Item("EmpRowID") = "HTT1" : .Item("ShiftID") = "HTT8" : .Item("WorkDate") = Day1 : .Item("Date1") = Day1.AddHours(17) : .Item("Date2") = Day1.AddHours(19) : .Item("OverHour") = 2D
+        End With
+        Session.Press(sc, "btnSave")
+        Assert.Equal("HTT1:2.00", CStr(Scalar("SELECT GROUP_CONCAT(d.EmpRowID, ':', d.OverHour) FROM HT_tblTimeOver h JOIN HT_tblTimeOverDetail d ON d.MRowID = h.MRowID WHERE h.Memo1 = 'Tăng ca'")))
+        Assert.True(Listed("HTO", "Tăng ca"))
+    End Sub
+
+    ' HTH's line of day columns (Day01, Day02 of the month) becomes a time line a day with hours.
+    <Fact>
+    Public Sub TimeHori_SpreadsItsDayColumnsIntoADayLineEach()
+        Rows()
+        Dim sc = Session.Open("HTH")
+        Session.Press(sc, "btnAdd")
+        Session.Enter(sc, "slkDepartID", "HTTD") : Session.Enter(sc, "txtMemo1", "Ngang")
+        With Session.Find(Of HT.HT_clsTimeHori)(sc, "List").DetailNew()
+            .Item("EmpRowID") = "HTT1" : .Item("ShiftID") = "HTT8" : .Item("TimeID") = "TG" : .Item("Day01") = 8D : .Item("Day02") = 6D
+        End With
+        Session.Press(sc, "btnSave")
+        Assert.Equal("HTH:1:8.00,HTH:2:6.00", CStr(Scalar("SELECT GROUP_CONCAT(h.MenuID, ':', DAY(d.WorkDate), ':', d.WorkHour1 ORDER BY d.WorkDate) FROM HT_tblTime h JOIN HT_tblTimeDetail d ON d.MRowID = h.MRowID")))
+        Assert.True(Listed("HTH", "Ngang"))
+    End Sub
+
+    ' HTP's rate on a series takes the series' unit when the series is picked in the grid, and saves with the staff it is for.
+    <Fact>
+    Public Sub ItemPrice_SavesARateInTheSeriesUnitWithItsStaff()
+        Rows()
+        Exec("INSERT IGNORE INTO CL_tblItemUM (UMID, UMName1) VALUES ('HTTU', 'Cái')") : JS_dtUnit = Nothing
+        Exec("INSERT INTO CL_tblItemSeries (SeriesID, SeriesName1, UMID) VALUES ('HTTS', 'Dòng thử', 'HTTU') ON DUPLICATE KEY UPDATE UMID = 'HTTU'")
+        Dim sc = Session.Open("HTP")
+        Session.Press(sc, "btnAdd")
+        Session.Enter(sc, "txtMemo1", "Đơn giá") : Session.Enter(sc, "cmbApplyID", "M01")
+        Dim list = Session.Find(Of HT.HT_clsItemPrice)(sc, "List")
+        list.ItemNew()
+        Dim items = Session.Find(Of GridView)(sc, "dgvItem")
+        items.SetRowCellValue(0, "SeriesID", "HTTS") : items.SetRowCellValue(0, "Price1", 1500D)
+        list.EmpNew()("EmpRowID") = "HTT1"
+        Session.Press(sc, "btnSave")
+        Assert.Equal("HTP:HTTS:HTTU:1500.0000|HTT1", CStr(Scalar("SELECT CONCAT(h.MenuID, ':', d.SeriesID, ':', d.UMID, ':', d.Price1, '|', (SELECT GROUP_CONCAT(e.EmpRowID) FROM HT_tblItemEmp e WHERE e.MRowID = h.MRowID)) " &
+            "FROM HT_tblItem h JOIN HT_tblItemDetail d ON d.MRowID = h.MRowID")))
+        Assert.True(Listed("HTP", "Đơn giá"))
+    End Sub
+
+    ' HTCS's ratio of a series, HT58's leave adjustment and HT59's leave rules of a job title, each saved from its grid and read back.
+    <Fact>
+    Public Sub RatioLeaveAdjustmentAndLeaveRules_SaveFromTheirGrids()
+        Rows()
+        Exec("INSERT IGNORE INTO CL_tblItemSeries (SeriesID, SeriesName1) VALUES ('HTTS', 'Dòng thử'), ('HTTS2', 'Dòng hai')")
+        Exec("INSERT IGNORE INTO CL_tblJobTitle (JobTitleID, JobTitleName1) VALUES ('HTTJ', 'Thợ')")
+        Dim sc = Session.Open("HTCS")
+        Session.Find(Of JS_FindBar)(sc, "JS_FindBar1").Find()
+        Session.Press(sc, "btnEdit")
+        Dim series = CType(Session.Find(Of Object)(sc, "ListData"), DataTable).Rows.Cast(Of DataRow).Single(Function(x) CStr(x("SeriesID1")) = "HTTS")
+        series("SeriesID2") = "HTTS2" : series("Ratio") = 1.5D
+        Session.Press(sc, "btnSave")
+        Assert.Equal("HTTS:HTTS2:1.500000", CStr(Scalar("SELECT GROUP_CONCAT(SeriesID1, ':', SeriesID2, ':', Ratio) FROM HT_tblConvertSeries")))
+
+        For Each pass In {1, 2}
+            sc = Session.Open("HT58")
+            Session.Find(Of JS_FindBar)(sc, "JS_FindBar1").Find()
+            Dim adj = CType(Session.Find(Of Object)(sc, "ListData"), DataTable)
+            If pass = 2 Then Assert.Equal("HTT1:3.0000", String.Join(",", adj.Rows.Cast(Of DataRow).Select(Function(r) r("EmpID") & ":" & r("DayAdj")))) : Exit For
+            Dim r1 = adj.NewRow() : r1("EmpID") = "HTT1" : r1("YearID") = Day1.Year : r1("DayAdj") = 3D : adj.Rows.Add(r1)
+            Session.Press(sc, "btnSave")
+        Next
+
+        For Each pass In {1, 2}
+            sc = Session.Open("HT59")
+            Dim grid = Session.Find(Of GridView)(sc, "dgvList")
+            grid.FocusedRowHandle = Enumerable.Range(0, grid.RowCount).Single(Function(i) CStr(grid.GetRowCellValue(i, "JobTitleID")) = "HTTJ")
+            Application.DoEvents()
+            Dim rules = Session.Find(Of HT.HT_clsSeniorDay)(sc, "List")
+            If pass = 2 Then Assert.Equal("0-12:12.00,13-999:14.00", String.Join(",", rules.DetailData.Rows.Cast(Of DataRow).Select(Function(r) r("Month1") & "-" & r("Month2") & ":" & r("DayOff")))) : Exit For
+            Session.Press(sc, "btnEdit")
+            With rules.DetailNew() : .Item("Month1") = 0 : .Item("Month2") = 12 : .Item("DayOff") = 12 : End With
+            With rules.DetailNew() : .Item("Month1") = 13 : .Item("Month2") = 999 : .Item("DayOff") = 14 : End With
+            Session.Press(sc, "btnSave")
+        Next
+    End Sub
+    ' HT35's scans of an employee found and corrected in their grid: a shift picked gives its hours, and hours worked entered fix the scan (IsFixed).
+    <Fact>
+    Public Sub MachineTimeEdit_FixesAScanGivenItsHours()
+        Rows()
+        Exec("INSERT INTO HT_tblMachineTime1 (EmpID, ScanTime, WorkDate) VALUES ('HTT1', '" & Day1.AddHours(8).ToString("yyyy-MM-dd HH:mm") & "', '" & Day1.ToString("yyyy-MM-dd") & "')")
+        Dim sc = Session.Open("HT35")
+        Dim find = Session.Find(Of JS_FindBar)(sc, "JS_FindBar1"), by = Session.Find(Of GridView)(find, "dgvList")
+        by.SetRowCellValue(Enumerable.Range(0, by.RowCount).First(Function(i) CStr(by.GetRowCellValue(i, "DataFind")) = "EmpID"), "DataValue", "HTT1")
+        find.Find()
+        Session.Press(sc, "btnEdit")
+        Dim grid = Session.Find(Of GridView)(sc, "dgvList")
+        grid.SetRowCellValue(0, "ShiftID", "HTT8") : grid.SetRowCellValue(0, "WorkHour", 7.5D)
+        Session.Press(sc, "btnSave")
+        Assert.Equal("HTT8:7.50:1", CStr(Scalar("SELECT GROUP_CONCAT(ShiftID, ':', WorkHour, ':', IsFixed) FROM HT_tblMachineTime1")))
     End Sub
 End Class
