@@ -154,4 +154,42 @@ Public Class DMTests
         Assert.Equal({"T7R/131T72"}, found.Select(Function(i) grid.GetRowCellValue(i, "DocumentID") & "/" & grid.GetRowCellValue(i, "AccountID")).ToArray())
     End Sub
 
+    ' DMI: a run over the 30 days to today on 131T7 at 1.5% a month finds the document's 2,000,000 overdue, gives 30,000 interest and
+    ' 3,000 tax, saves with its line, comes back on reopening and prints that line into DMI's template.
+    <Fact>
+    Public Sub InterestRunCalculatesSavesReopensAndPrints()
+        Clear()
+        Document(40)
+        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('T7B515', 'Lãi thử', 7), ('3331T7', 'Thuế thử', 3)")
+        Exec("DELETE FROM DM_tblInterestDetail WHERE DebtID = 'T7U'")
+        Exec("DELETE FROM DM_tblInterest WHERE Memo1 = 'T7 lãi'")
+        JS_dtAcct = Nothing
+        Dim screen = Session.Open("DMI")
+        Using Session.Answer(DialogResult.OK)
+            Session.Press(screen, "btnAdd")
+            Session.Enter(screen, "cmbBranchID", JS_BranchID)
+            Session.Enter(screen, "cmbDebtAcctID", "131T7")
+            Session.Enter(screen, "cmbExpAcctID", "T7B515")
+            Session.Enter(screen, "cmbTaxAcctID", "3331T7")
+            Session.Enter(screen, "cldDate1", Today.AddDays(-29))
+            Session.Enter(screen, "cldDate2", Today)
+            Session.Enter(screen, "nudEarlyRate", 1.5D)
+            Session.Enter(screen, "nudTaxRate", 10D)
+            Session.Enter(screen, "txtMemo1", "T7 lãi")
+            GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Session.Find(Of Control)(screen, "btnDebt"), {EventArgs.Empty})
+            Session.Press(screen, "btnSave")
+        End Using
+        screen.Close()
+        screen = Session.Open("DMI")
+        Dim list = Session.Find(Of GridView)(screen, "dgvList")
+        Dim row = Enumerable.Range(0, list.RowCount).Single(Function(i) CStr(list.GetRowCellValue(i, "Memo1")) = "T7 lãi")
+        Assert.Equal(30000D, CDec(list.GetRowCellValue(row, "InterAmt")))
+        list.FocusedRowHandle = row
+        Session.Press(screen, "btnPrint")
+        Dim report = screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single()
+        Assert.Equal("FRDMI01", Session.Find(Of Control)(report, "lblMRowID").Text)
+        Assert.Equal({"T7U 30 30000.0000 3000.0000"}, Rows("SELECT CONCAT(RefID, ' ', InterDay, ' ', InterAmt, ' ', TaxAmt) FROM `z" & JS_OutputName & "_DM_prtInterest`"))
+        report.Close()
+    End Sub
+
 End Class

@@ -91,6 +91,8 @@ BEGIN
            DATEDIFF(q.Date2, q.Date1) + 1 AS InterDay, IFNULL(EarlyRate, 0) AS InterRate,
            ROUND(q.DebtCalc * IFNULL(EarlyRate, 0) / 100 * (DATEDIFF(q.Date2, q.Date1) + 1) / 30, 0) AS InterAmt,
            ROUND(ROUND(q.DebtCalc * IFNULL(EarlyRate, 0) / 100 * (DATEDIFF(q.Date2, q.Date1) + 1) / 30, 0) * IFNULL(TaxRate, 0) / 100, 0) AS TaxAmt,
+           ROUND(q.DebtCalc * IFNULL(EarlyRate, 0) / 100 * (DATEDIFF(q.Date2, q.Date1) + 1) / 30, 0)
+             - ROUND(ROUND(q.DebtCalc * IFNULL(EarlyRate, 0) / 100 * (DATEDIFF(q.Date2, q.Date1) + 1) / 30, 0) * IFNULL(TaxRate, 0) / 100, 0) AS IncomeAmt,
            q.InvRemark AS Remark1, '' AS Remark2
       FROM (SELECT l.DebtID, l.RefID, l.RefDate, l.DueDate, l.DebtObjID, IFNULL(o.ObjectName1, '') AS ObjectName1, l.InvRemark,
                    GREATEST(Date1, DATE_ADD(IFNULL(l.DueDate, l.DebtDate), INTERVAL 1 DAY)) AS Date1, Date2 AS Date2,
@@ -124,6 +126,24 @@ BEGIN
     INSERT INTO DM_tblInterestDetail (SessionID, DebtID, Date1, Date2, DebtCalc, InterDay, InterRate, InterAmt, TaxAmt, Remark1, Remark2)
     VALUES (SessionID, DebtID, Date1, Date2, IFNULL(DebtCalc, 0), IFNULL(InterDay, 0), IFNULL(InterRate, 0), IFNULL(InterAmt, 0),
             IFNULL(TaxAmt, 0), IFNULL(Remark1, ''), IFNULL(Remark2, ''));
+END //
+
+-- The print of the runs picked under SessionID (CZ_tblSelectedList, AP.Func.ListPrt): each run with its lines, as
+-- z<OutputName>_DM_prtInterest for DMI's template (rows/DM_Print.sql).
+CREATE PROCEDURE DM_prtInterest(IN SessionID VARCHAR(50), IN OutputName VARCHAR(100))
+BEGIN
+    SET @DM_tbl = CONCAT('`z', REPLACE(CONCAT(IFNULL(OutputName, ''), '_DM_prtInterest'), '`', '``'), '`');
+    SET @DM_sql = CONCAT('DROP TABLE IF EXISTS ', @DM_tbl);
+    PREPARE DM_stmt FROM @DM_sql; EXECUTE DM_stmt; DEALLOCATE PREPARE DM_stmt;
+    SET @DM_sql = CONCAT('CREATE TABLE ', @DM_tbl, ' AS SELECT i.MRowID, i.BranchID, i.DebtAcctID, IFNULL(a.AccountName1, '''') AS DebtAcctName, ',
+        'i.Date1 AS RunDate1, i.Date2 AS RunDate2, i.Memo1, i.EarlyRate, i.TaxRate, d.iRowID, d.DebtID, IFNULL(l.RefID, '''') AS RefID, l.DueDate, ',
+        'IFNULL(l.DebtObjID, '''') AS DebtObjID, IFNULL(o.ObjectName1, '''') AS ObjectName1, d.Date1, d.Date2, d.DebtCalc, d.InterDay, d.InterRate, ',
+        'd.InterAmt, d.TaxAmt, d.InterAmt - d.TaxAmt AS IncomeAmt, d.Remark1 ',
+        'FROM DM_tblInterest i JOIN CZ_tblSelectedList s ON s.SessionID = ? AND s.MRowID = i.MRowID ',
+        'JOIN DM_tblInterestDetail d ON d.MRowID = i.MRowID LEFT JOIN DM_tblDebtList l ON l.DebtID = d.DebtID ',
+        'LEFT JOIN CL_tblObjectList o ON o.ObjectID = l.DebtObjID LEFT JOIN CL_tblAccountList a ON a.AccountID = i.DebtAcctID');
+    SET @DM_session = IFNULL(SessionID, '');
+    PREPARE DM_stmt FROM @DM_sql; EXECUTE DM_stmt USING @DM_session; DEALLOCATE PREPARE DM_stmt;
 END //
 
 DELIMITER ;

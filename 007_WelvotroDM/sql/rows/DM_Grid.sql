@@ -307,7 +307,8 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('DMID', 'InterRate', 'InterRate', N'Lãi suất', 110, 2, 1, 'R', 9, 1, 0, 1, 0),
 ('DMID', 'InterAmt', 'InterAmt', N'Tiền lãi', 110, 2, 1, 'B', 10, 1, 1, 1, 0),
 ('DMID', 'TaxAmt', 'TaxAmt', N'Tiền thuế', 110, 2, 1, 'B', 11, 1, 1, 1, 0),
-('DMID', 'Remark1', 'Remark1', N'Diễn giải', 200, 4, 0, '', 12, 1, 0, 1, 0);
+('DMID', 'IncomeAmt', 'IncomeAmt', N'Lãi sau thuế', 110, 2, 0, 'B', 12, 1, 1, 1, 0),
+('DMID', 'Remark1', 'Remark1', N'Diễn giải', 200, 4, 0, '', 13, 1, 0, 1, 0);
 INSERT INTO AP_tblFindBar (FindID, DataFind, DataField, DataType, DataCaption1, DataCaption2, DataFunc, iRow) VALUES
 ('DM', 'RefID', 'RefID', 4, N'Số chứng từ', 'Number', 'Like', 1), ('DM', 'DebtObjID', 'DebtObjID', 4, N'Đối tượng', 'Object', 'Like', 2),
 ('DM', 'DebtAcctID', 'DebtAcctID', 4, N'Tài khoản', 'Account', 'Like', 3), ('DM', 'PeriodID', 'PeriodID', 4, N'Kỳ', 'Period', 'Like', 4),
