@@ -192,4 +192,51 @@ Public Class DMTests
         report.Close()
     End Sub
 
+    ' DML: a receivable limit of 3,000,000 set on T7O, who owes 2,000,000 on its document, leaves 1,000,000 on screen and on reopening.
+    <Fact>
+    Public Sub ObjectLimitSavesAndShowsWhatIsLeft()
+        Clear()
+        Document(40)
+        Exec("DELETE FROM DM_tblObjectLimit WHERE ObjectID = 'T7O'")
+        Dim screen = Session.Open("DML")
+        Session.Find(Of JS_FindBar)(screen, "JS_FindBar1").Find()
+        Dim grid = Session.Find(Of GridView)(screen, "dgvList")
+        Dim row = Enumerable.Range(0, grid.RowCount).Single(Function(i) CStr(grid.GetRowCellValue(i, "ObjectID")) = "T7O")
+        Assert.Equal(2000000D, CDec(grid.GetRowCellValue(row, "BaseBalAR")))
+        Session.Press(screen, "btnEdit")
+        grid.SetRowCellValue(row, "DebtLimitAR", 3000000D)
+        Assert.Equal(1000000D, CDec(grid.GetRowCellValue(row, "DebtLimitRM")))
+        Session.Press(screen, "btnSave")
+        screen.Close()
+        screen = Session.Open("DML")
+        Session.Find(Of JS_FindBar)(screen, "JS_FindBar1").Find()
+        grid = Session.Find(Of GridView)(screen, "dgvList")
+        row = Enumerable.Range(0, grid.RowCount).Single(Function(i) CStr(grid.GetRowCellValue(i, "ObjectID")) = "T7O")
+        Assert.Equal({3000000D, 1000000D}, {CDec(grid.GetRowCellValue(row, "DebtLimitAR")), CDec(grid.GetRowCellValue(row, "DebtLimitRM"))})
+        screen.Close()
+    End Sub
+
+    ' DZC: paid down to 10,000, under the 20,000 threshold, the document is cleared by a general journal voucher that credits it
+    ' 10,000 against the offset account.
+    <Fact>
+    Public Sub ClearingPostsTheSmallBalanceLeft()
+        Clear()
+        Document(40)
+        Exec("UPDATE GA_tblEntryDetail SET Credit = IF(Credit > 0, 2490000, 0), Debit = IF(Debit > 0, 2490000, 0), OrglAmt = IF(OrglAmt > 0, 99.6, 0) WHERE MRowID = 'T7R'")
+        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('T7B711', 'Thu khác thử', 7)")
+        JS_dtAcct = Nothing
+        Dim screen = Session.Open("DZC")
+        Using Session.Answer(DialogResult.OK)
+            Session.Enter(screen, "cmbDebtAcctID", "131T7")
+            Session.Enter(screen, "cmbiData", "1")
+            Session.Enter(screen, "cmbOffAcctID", "T7B711")
+            Session.Enter(screen, "txtMemo1", "T7 xóa số dư")
+            Session.Press(screen, "btnAdd")
+            Session.Press(screen, "btnSave")
+        End Using
+        Assert.Equal({"131T7/0.0000/10000.0000/T7U", "T7B711/10000.0000/0.0000/"},
+                     Rows("SELECT CONCAT(d.AccountID, '/', d.Debit, '/', d.Credit, '/', d.DebtID) FROM GA_tblEntryDetail d JOIN GA_tblEntry e ON e.MRowID = d.MRowID WHERE e.Memo1 = 'T7 xóa số dư' AND e.TransID = 'GJ' ORDER BY d.iRow"))
+        screen.Close()
+    End Sub
+
 End Class
