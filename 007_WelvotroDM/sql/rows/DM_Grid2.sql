@@ -44,3 +44,19 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('DZT', 'Debit', 'Debit', N'Nợ', 110, 2, 0, 'B', 12, 1, 1, 1, 0),
 ('DZT', 'Credit', 'Credit', N'Có', 110, 2, 0, 'B', 13, 1, 1, 1, 0),
 ('DZT', 'Remark1', 'Remark1', N'Diễn giải', 200, 4, 0, '', 14, 1, 0, 1, 0);
+-- The interest report (DM52: DM_rpt52Interest, the lines of the interest runs).
+INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly, IsCount, IsFilterRow, IsGroupPanel, IsShowFooter) VALUES ('DM52', N'Bảng kê lãi vay', 1, 1, 1, 1, 1);
+INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex, ColBand, IsSum, IsVisible, IsFixed) VALUES
+('DM52', 'AccountID', 'AccountID', N'Tài khoản', 80, 4, 0, '', 0, 0, 0, 1, 1),
+('DM52', 'ObjectID', 'ObjectID', N'Đối tượng', 90, 4, 0, '', 1, 0, 0, 1, 1),
+('DM52', 'ObjectName1', 'ObjectName1', N'Tên đối tượng', 200, 4, 0, '', 2, 0, 0, 1, 0),
+('DM52', 'RefID', 'RefID', N'Số chứng từ', 90, 4, 0, '', 3, 0, 0, 1, 0),
+('DM52', 'DueDate', 'DueDate', N'Hạn thanh toán', 80, 3, 0, '', 4, 0, 0, 1, 0),
+('DM52', 'Date1', 'Date1', N'Tính từ', 80, 3, 0, '', 5, 0, 0, 1, 0),
+('DM52', 'Date2', 'Date2', N'Tính đến', 80, 3, 0, '', 6, 0, 0, 1, 0),
+('DM52', 'DebtCalc', 'DebtCalc', N'Số tiền nợ', 110, 2, 0, 'B', 7, 0, 0, 1, 0),
+('DM52', 'InterDay', 'InterDay', N'Số ngày', 60, 1, 0, '', 8, 0, 0, 1, 0),
+('DM52', 'InterRate', 'InterRate', N'Lãi suất', 70, 2, 0, 'R', 9, 0, 0, 1, 0),
+('DM52', 'InterAmt', 'InterAmt', N'Tiền lãi', 110, 2, 0, 'B', 10, 0, 1, 1, 0),
+('DM52', 'TaxAmt', 'TaxAmt', N'Tiền thuế', 110, 2, 0, 'B', 11, 0, 1, 1, 0),
+('DM52', 'Memo1', 'Memo1', N'Diễn giải', 200, 4, 0, '', 12, 0, 0, 1, 0);
