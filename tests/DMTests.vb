@@ -239,4 +239,19 @@ Public Class DMTests
         screen.Close()
     End Sub
 
+    ' DM11's print: the 2,000,000 left, 40 days past due, falls in the second 30-day band and the preview opens on DM11's template.
+    <Fact>
+    Public Sub AgedDebtPrintsItsBands()
+        Clear()
+        Document(40)
+        Dim screen = Session.Open("DM11")
+        Session.Find(Of AP_ucPrintListed)(screen, "AP_AcctListed1").Text = "131T7"
+        Session.Press(screen, "btnPrint")
+        Dim report = screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single()
+        Assert.Equal("FRDM1101", Session.Find(Of Control)(report, "lblMRowID").Text)
+        Assert.Equal({"T7O 2000000.0000 0.0000 2000000.0000"}, Rows("SELECT CONCAT(ObjectID, ' ', BaseBal, ' ', Base1, ' ', Base2) FROM `z" & JS_OutputName & "_DM_tmpDebtAged1`"))
+        report.Close()
+        screen.Close()
+    End Sub
+
 End Class
