@@ -154,4 +154,104 @@ Public Class DMTests
         Assert.Equal({"T7R/131T72"}, found.Select(Function(i) grid.GetRowCellValue(i, "DocumentID") & "/" & grid.GetRowCellValue(i, "AccountID")).ToArray())
     End Sub
 
+    ' DMI: a run over the 30 days to today on 131T7 at 1.5% a month finds the document's 2,000,000 overdue, gives 30,000 interest and
+    ' 3,000 tax, saves with its line, comes back on reopening and prints that line into DMI's template.
+    <Fact>
+    Public Sub InterestRunCalculatesSavesReopensAndPrints()
+        Clear()
+        Document(40)
+        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('T7B515', 'Lãi thử', 7), ('3331T7', 'Thuế thử', 3)")
+        Exec("DELETE FROM DM_tblInterestDetail WHERE DebtID = 'T7U'")
+        Exec("DELETE FROM DM_tblInterest WHERE Memo1 = 'T7 lãi'")
+        JS_dtAcct = Nothing
+        Dim screen = Session.Open("DMI")
+        Using Session.Answer(DialogResult.OK)
+            Session.Press(screen, "btnAdd")
+            Session.Enter(screen, "cmbBranchID", JS_BranchID)
+            Session.Enter(screen, "cmbDebtAcctID", "131T7")
+            Session.Enter(screen, "cmbExpAcctID", "T7B515")
+            Session.Enter(screen, "cmbTaxAcctID", "3331T7")
+            Session.Enter(screen, "cldDate1", Today.AddDays(-29))
+            Session.Enter(screen, "cldDate2", Today)
+            Session.Enter(screen, "nudEarlyRate", 1.5D)
+            Session.Enter(screen, "nudTaxRate", 10D)
+            Session.Enter(screen, "txtMemo1", "T7 lãi")
+            GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Session.Find(Of Control)(screen, "btnDebt"), {EventArgs.Empty})
+            Session.Press(screen, "btnSave")
+        End Using
+        screen.Close()
+        screen = Session.Open("DMI")
+        Dim list = Session.Find(Of GridView)(screen, "dgvList")
+        Dim row = Enumerable.Range(0, list.RowCount).Single(Function(i) CStr(list.GetRowCellValue(i, "Memo1")) = "T7 lãi")
+        Assert.Equal(30000D, CDec(list.GetRowCellValue(row, "InterAmt")))
+        list.FocusedRowHandle = row
+        Session.Press(screen, "btnPrint")
+        Dim report = screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single()
+        Assert.Equal("FRDMI01", Session.Find(Of Control)(report, "lblMRowID").Text)
+        Assert.Equal({"T7U 30 30000.0000 3000.0000"}, Rows("SELECT CONCAT(RefID, ' ', InterDay, ' ', InterAmt, ' ', TaxAmt) FROM `z" & JS_OutputName & "_DM_prtInterest`"))
+        report.Close()
+    End Sub
+
+    ' DML: a receivable limit of 3,000,000 set on T7O, who owes 2,000,000 on its document, leaves 1,000,000 on screen and on reopening.
+    <Fact>
+    Public Sub ObjectLimitSavesAndShowsWhatIsLeft()
+        Clear()
+        Document(40)
+        Exec("DELETE FROM DM_tblObjectLimit WHERE ObjectID = 'T7O'")
+        Dim screen = Session.Open("DML")
+        Session.Find(Of JS_FindBar)(screen, "JS_FindBar1").Find()
+        Dim grid = Session.Find(Of GridView)(screen, "dgvList")
+        Dim row = Enumerable.Range(0, grid.RowCount).Single(Function(i) CStr(grid.GetRowCellValue(i, "ObjectID")) = "T7O")
+        Assert.Equal(2000000D, CDec(grid.GetRowCellValue(row, "BaseBalAR")))
+        Session.Press(screen, "btnEdit")
+        grid.SetRowCellValue(row, "DebtLimitAR", 3000000D)
+        Assert.Equal(1000000D, CDec(grid.GetRowCellValue(row, "DebtLimitRM")))
+        Session.Press(screen, "btnSave")
+        screen.Close()
+        screen = Session.Open("DML")
+        Session.Find(Of JS_FindBar)(screen, "JS_FindBar1").Find()
+        grid = Session.Find(Of GridView)(screen, "dgvList")
+        row = Enumerable.Range(0, grid.RowCount).Single(Function(i) CStr(grid.GetRowCellValue(i, "ObjectID")) = "T7O")
+        Assert.Equal({3000000D, 1000000D}, {CDec(grid.GetRowCellValue(row, "DebtLimitAR")), CDec(grid.GetRowCellValue(row, "DebtLimitRM"))})
+        screen.Close()
+    End Sub
+
+    ' DZC: paid down to 10,000, under the 20,000 threshold, the document is cleared by a general journal voucher that credits it
+    ' 10,000 against the offset account.
+    <Fact>
+    Public Sub ClearingPostsTheSmallBalanceLeft()
+        Clear()
+        Document(40)
+        Exec("UPDATE GA_tblEntryDetail SET Credit = IF(Credit > 0, 2490000, 0), Debit = IF(Debit > 0, 2490000, 0), OrglAmt = IF(OrglAmt > 0, 99.6, 0) WHERE MRowID = 'T7R'")
+        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('T7B711', 'Thu khác thử', 7)")
+        JS_dtAcct = Nothing
+        Dim screen = Session.Open("DZC")
+        Using Session.Answer(DialogResult.OK)
+            Session.Enter(screen, "cmbDebtAcctID", "131T7")
+            Session.Enter(screen, "cmbiData", "1")
+            Session.Enter(screen, "cmbOffAcctID", "T7B711")
+            Session.Enter(screen, "txtMemo1", "T7 xóa số dư")
+            Session.Press(screen, "btnAdd")
+            Session.Press(screen, "btnSave")
+        End Using
+        Assert.Equal({"131T7/0.0000/10000.0000/T7U", "T7B711/10000.0000/0.0000/"},
+                     Rows("SELECT CONCAT(d.AccountID, '/', d.Debit, '/', d.Credit, '/', d.DebtID) FROM GA_tblEntryDetail d JOIN GA_tblEntry e ON e.MRowID = d.MRowID WHERE e.Memo1 = 'T7 xóa số dư' AND e.TransID = 'GJ' ORDER BY d.iRow"))
+        screen.Close()
+    End Sub
+
+    ' DM11's print: the 2,000,000 left, 40 days past due, falls in the second 30-day band and the preview opens on DM11's template.
+    <Fact>
+    Public Sub AgedDebtPrintsItsBands()
+        Clear()
+        Document(40)
+        Dim screen = Session.Open("DM11")
+        Session.Find(Of AP_ucPrintListed)(screen, "AP_AcctListed1").Text = "131T7"
+        Session.Press(screen, "btnPrint")
+        Dim report = screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single()
+        Assert.Equal("FRDM1101", Session.Find(Of Control)(report, "lblMRowID").Text)
+        Assert.Equal({"T7O 2000000.0000 0.0000 2000000.0000"}, Rows("SELECT CONCAT(ObjectID, ' ', BaseBal, ' ', Base1, ' ', Base2) FROM `z" & JS_OutputName & "_DM_tmpDebtAged1`"))
+        report.Close()
+        screen.Close()
+    End Sub
+
 End Class

@@ -51,7 +51,11 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('DML', 'ObjectName1', 'ObjectName1', N'Tên đối tượng', 200, 4, 0, '', 1, 1, 0, 1, 0),
 ('DML', 'PaymentID', 'PaymentID', N'Thanh toán', 90, 4, 6, '', 2, 1, 0, 1, 0),
 ('DML', 'DebtLimitAR', 'DebtLimitAR', N'Hạn mức phải thu', 110, 2, 1, 'B', 3, 1, 0, 1, 0),
-('DML', 'DebtLimitAP', 'DebtLimitAP', N'Hạn mức phải trả', 110, 2, 1, 'B', 4, 1, 0, 1, 0),
+('DML', 'BaseBalAR', 'BaseBalAR', N'Dư nợ phải thu', 110, 2, 0, 'B', 4, 1, 0, 1, 0),
+('DML', 'DebtLimitRM', 'DebtLimitRM', N'Còn được nợ', 110, 2, 0, 'B', 5, 1, 0, 1, 0),
+('DML', 'DebtLimitAP', 'DebtLimitAP', N'Hạn mức phải trả', 110, 2, 1, 'B', 6, 1, 0, 1, 0),
+('DML', 'BaseBalAP', 'BaseBalAP', N'Dư nợ phải trả', 110, 2, 0, 'B', 7, 1, 0, 1, 0),
+('DML', 'DebtLimitPM', 'DebtLimitPM', N'Còn được trả', 110, 2, 0, 'B', 8, 1, 0, 1, 0),
 ('DM11', 'AccountID', 'AccountID', N'Tài khoản', 90, 4, 0, '', 0, 0, 0, 1, 1),
 ('DM31', 'AccountID', 'AccountID', N'Tài khoản', 90, 4, 0, '', 0, 0, 0, 1, 1),
 ('DM11', 'ObjectID', 'ObjectID', N'Đối tượng', 90, 4, 0, '', 1, 0, 0, 1, 1),
@@ -307,7 +311,8 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('DMID', 'InterRate', 'InterRate', N'Lãi suất', 110, 2, 1, 'R', 9, 1, 0, 1, 0),
 ('DMID', 'InterAmt', 'InterAmt', N'Tiền lãi', 110, 2, 1, 'B', 10, 1, 1, 1, 0),
 ('DMID', 'TaxAmt', 'TaxAmt', N'Tiền thuế', 110, 2, 1, 'B', 11, 1, 1, 1, 0),
-('DMID', 'Remark1', 'Remark1', N'Diễn giải', 200, 4, 0, '', 12, 1, 0, 1, 0);
+('DMID', 'IncomeAmt', 'IncomeAmt', N'Lãi sau thuế', 110, 2, 0, 'B', 12, 1, 1, 1, 0),
+('DMID', 'Remark1', 'Remark1', N'Diễn giải', 200, 4, 0, '', 13, 1, 0, 1, 0);
 INSERT INTO AP_tblFindBar (FindID, DataFind, DataField, DataType, DataCaption1, DataCaption2, DataFunc, iRow) VALUES
 ('DM', 'RefID', 'RefID', 4, N'Số chứng từ', 'Number', 'Like', 1), ('DM', 'DebtObjID', 'DebtObjID', 4, N'Đối tượng', 'Object', 'Like', 2),
 ('DM', 'DebtAcctID', 'DebtAcctID', 4, N'Tài khoản', 'Account', 'Like', 3), ('DM', 'PeriodID', 'PeriodID', 4, N'Kỳ', 'Period', 'Like', 4),
