@@ -482,4 +482,60 @@ Public Class IMTests
         ' 12 out of a store that holds 10: the line out is short by 2; the line in takes nothing out.
         Assert.Equal({S1 & " -2"}, Report("IM_spViewInstant_Get1", {"StoreID", "QtyEnd"}, doc.SessionID, "IA", "", 1))
     End Sub
+
+    <Fact>
+    Public Sub TransferLines_AreCheckedAgainstTheStockOfTheStoreTheyLeave()
+        Clear()
+        Stock("II", S1, 10D, 1000D, Today)
+        Dim check = Function(transID As String)
+                        Dim doc As New IM_clsMove With {.Trans = New JS_clsTrans With {.TransID = transID}, .iSave = 2, .SessionID = JS_Funs.JS_NewID}
+                        doc.ListLoad(" WHERE (1=0)")
+                        doc.ListAdd()
+                        doc.ItemLoad(True)
+                        Dim line = doc.ItemNew()
+                        line("ItemID") = Item : line("StoreID1") = S1 : line("StoreID2") = S2 : line("IvmAcctID") = Acct : line("QtyUM1") = 12D
+                        Assert.True(doc.ItemSave())
+                        Return Report("IM_spViewInstant_Get1", {"StoreID", "QtyEnd"}, doc.SessionID, transID, "", 1)
+                    End Function
+        ' 12 out of a store that holds 10; a transfer in (IN) only brings the goods into the other store.
+        Assert.Equal({S1 & " -2"}, check("IT"))
+        Assert.Empty(check("IN"))
+    End Sub
+
+    <Fact>
+    Public Sub LabelsScannedAgain_ComeIntoTheVoucherAsLinesOfTheirItems()
+        Clear()
+        Exec("REPLACE INTO SS_tblIdentityList (IdentityID, ItemID, StoreID, QtyUM1) VALUES ('T9MID1', '" & Item & "', '" & S1 & "', 7)")
+        Dim doc As New IM_clsInside With {.Trans = New JS_clsTrans With {.TransID = "IE"}, .iSave = 2, .SessionID = JS_Funs.JS_NewID}
+        doc.ListLoad(" WHERE (1=0)")
+        doc.ListAdd()
+        doc.ItemLoad(True)
+        ' Weighed again into S2 on the scan screen (SS_frmIdentityRget), which saves the label under the voucher's session.
+        Dim scan As New SS.SS_clsIdentityList With {.SessionID = doc.SessionID, .TransID = "IE", .IdentityID = "T9MID1", .StoreID = S2, .QtyUM1 = 6.5D}
+        Assert.True(scan.Save())
+        Assert.Equal("", doc.ItemSS_Get())
+        Assert.Equal({Item & " " & S2 & " 6.5 T9MID1"}, doc.ItemData.Rows.Cast(Of DataRow).Select(Function(r) r("ItemID") & " " & r("StoreID") & " " &
+                     CDec(r("QtyUM1")).ToString("0.##", Globalization.CultureInfo.InvariantCulture) & " " & r("IdentityID")))
+    End Sub
+
+    <Fact>
+    Public Sub CostSheet_TakesItsLinesFromAnExcelSheetAndSavesThem()
+        Clear()
+        Exec("DROP TABLE IF EXISTS `z" & JS_OutputName & "_IM_tmpEvaluteItem`")
+        Exec("CREATE TABLE `z" & JS_OutputName & "_IM_tmpEvaluteItem` AS SELECT '" & Item & "' AS ItemID, 12.5 AS CostUM1, 25 AS CostUM2 UNION ALL SELECT '', 0, 0")
+        Dim screen = Session.Open("IEV")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "txtMemo1", "Giá từ Excel")
+        Using Session.Answer(DialogResult.OK)
+            Session.Press(screen, "btnExcel")
+        End Using
+        Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
+        ' The sheet gives both costs: its line takes the factor between them, which a change of CostUM1 then applies.
+        lines.SetRowCellValue(0, "CostUM1", 10D)
+        Using Session.Answer(DialogResult.Cancel)
+            Session.Press(screen, "btnSave")
+        End Using
+        Assert.Equal(1, CType(screen, JS_Form).iStatus)
+        Assert.Equal({"10 20"}, Rows("SELECT CONCAT(CAST(CostUM1 AS DOUBLE), ' ', CAST(CostUM2 AS DOUBLE)) FROM IM_tblEvaluteItem WHERE ItemID = '" & Item & "'"))
+    End Sub
 End Class

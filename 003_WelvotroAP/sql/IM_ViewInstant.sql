@@ -47,8 +47,8 @@ BEGIN
      ORDER BY v.ItemID, v.ColorID, v.SizeID, v.StoreID;
 END //
 
--- The lines staged under SessionID (a voucher's, or an adjustment's lines out) that take their item's stock (without document MRowID's
--- saved lines) below zero; a receipt (II) takes nothing out.
+-- The lines staged under SessionID (a voucher's, an adjustment's lines out, a transfer's out of StoreID1 and, IT and IN, into StoreID2)
+-- that take their item's stock (without document MRowID's saved lines) below zero; a receipt (II) takes nothing out.
 CREATE PROCEDURE IM_spViewInstant_Get1(IN SessionID VARCHAR(20), IN TransID VARCHAR(10), IN MRowID VARCHAR(20), IN iData TINYINT)
 BEGIN
     SELECT s.* FROM (
@@ -57,7 +57,11 @@ BEGIN
                IM_fnQtyBal(t.ItemID, t.ColorID, t.SizeID, t.StoreID, MRowID, 1) - SUM(t.QtyUM1) AS QtyEnd
           FROM (SELECT e.SessionID, e.ItemID, e.ColorID, e.SizeID, e.StoreID, e.QtyUM1, e.IsDel FROM IM_tmpEntryItem e
                 UNION ALL
-                SELECT a.SessionID, a.ItemID, a.ColorID, a.SizeID, a.StoreID, a.QtyUM1, a.IsDel FROM IM_tmpAlterItem a WHERE a.IsImp = 0) t
+                SELECT a.SessionID, a.ItemID, a.ColorID, a.SizeID, a.StoreID, a.QtyUM1, a.IsDel FROM IM_tmpAlterItem a WHERE a.IsImp = 0
+                UNION ALL
+                SELECT m.SessionID, m.ItemID, m.ColorID, m.SizeID, m.StoreID1, m.QtyUM1, m.IsDel FROM IM_tmpMoveItem m WHERE IFNULL(TransID, '') <> 'IN'
+                UNION ALL
+                SELECT m.SessionID, m.ItemID, m.ColorID, m.SizeID, m.StoreID2, -m.QtyUM1, m.IsDel FROM IM_tmpMoveItem m WHERE TransID IN ('IT', 'IN')) t
           LEFT JOIN CL_tblItemList c ON c.ItemID = t.ItemID
          WHERE t.SessionID = SessionID AND t.IsDel = 0 AND IFNULL(TransID, '') <> 'II'
          GROUP BY t.ItemID, c.ItemName1, t.ColorID, t.SizeID, t.StoreID, c.UMID1) s

@@ -225,7 +225,7 @@ BEGIN
     SELECT q.*, IFNULL(l.LotNo, '') AS LotNo, IF(q.QtyUM1 = 0, 0, q.CostAmt / q.QtyUM1) AS CostUM1, IF(q.QtyUM2 = 0, 0, q.CostAmt / q.QtyUM2) AS CostUM2,
            IFNULL(c.ItemName1, '') AS ItemName1, IFNULL(c.UMID1, '') AS UMID1, IFNULL(c.UMID2, '') AS UMID2, IFNULL(c.UMID3, '') AS UMID3,
            IFNULL(c.Factor1, 1) AS Factor1, IFNULL(c.Factor3, 1) AS Factor3, c.iDecUM1, c.iDecUM2,
-           c.iDecUM3, IFNULL(c.IsLotSeri, 0) AS IsLotSeri, 0 AS iLocked
+           c.iDecUM3, IFNULL(c.IsLotSeri, 0) AS IsLotSeri, 0 AS iLocked, '' AS RSID
       FROM (SELECT i.RowID, i.MRowID, i.SOMRowID, i.MPMRowID, i.MOMRowID, i.EOMRowID, i.IRSRowID, i.SODRowID, i.ItemID, i.ColorID, i.SizeID,
                    i.AbcID, i.LotID, i.QtyUM1, i.QtyUM2, i.QtyUM3, i.CostAmt, i.StoreID, i.LocalID, i.IvmAcctID, i.OffAcctID, i.ProjID, i.JobID,
                    i.CostID, i.MachineID, i.SpotID, i.Remark1, i.Remark2, i.IsFixed, i.IsImp, i.IsScale, i.IdentityID, i.RdRowID, i.ViewF3ID, i.iRow

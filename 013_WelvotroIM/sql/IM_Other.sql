@@ -881,10 +881,25 @@ BEGIN
      ORDER BY i.ItemID;
 END //
 
+-- The lines of the Excel sheet that AP_ImportExcel saved as z<OutputName>_IM_tmpEvaluteItem (ItemID, CostUM1 and any of ColorID, SizeID,
+-- CostUM2, Factor2, Remark), with the columns of IM_spEvaluteItem_Load: Factor2 as the sheet gives it, else CostUM2 / CostUM1, else 1.
 CREATE PROCEDURE IM_spEvaluteItem_Imp(IN OutputName VARCHAR(100))
 BEGIN
-    SET @IM_sql = CONCAT('SELECT s.*, IFNULL(c.ItemName1, '''') AS ItemName1, IFNULL(c.UMID1, '''') AS UMID1, IFNULL(c.UMID2, '''') AS UMID2 FROM `',
-        REPLACE(CONCAT('z', IFNULL(OutputName, ''), '_IM_tmpEvaluteItem'), '`', '``'), '` s LEFT JOIN CL_tblItemList c ON c.ItemID = s.ItemID');
+    DECLARE vTbl VARCHAR(200) DEFAULT CONCAT('z', IFNULL(OutputName, ''), '_IM_tmpEvaluteItem');
+    DECLARE vCols TEXT;
+    DECLARE vF2 TEXT;
+    SELECT IFNULL(GROUP_CONCAT(c.COLUMN_NAME), '') INTO vCols FROM information_schema.COLUMNS c
+     WHERE c.TABLE_SCHEMA = DATABASE() AND c.TABLE_NAME = vTbl;
+    SET vF2 = IF(FIND_IN_SET('Factor2', vCols), 'IFNULL(s.Factor2, 1)',
+              IF(FIND_IN_SET('CostUM2', vCols), 'IF(IFNULL(s.CostUM1, 0) = 0, 1, IFNULL(s.CostUM2, 0) / s.CostUM1)', '1'));
+    SET @IM_sql = CONCAT('SELECT s.ItemID, IFNULL(c.ItemName1, '''') AS ItemName1, ',
+        IF(FIND_IN_SET('ColorID', vCols), 'IFNULL(s.ColorID, '''')', ''''''), ' AS ColorID, ',
+        IF(FIND_IN_SET('SizeID', vCols), 'IFNULL(s.SizeID, '''')', ''''''), ' AS SizeID, ',
+        'IFNULL(c.UMID1, '''') AS UMID1, IFNULL(c.UMID2, '''') AS UMID2, CAST(IFNULL(s.CostUM1, 0) AS DECIMAL(18,4)) AS CostUM1, ',
+        'CAST(', IF(FIND_IN_SET('CostUM2', vCols), CONCAT('IFNULL(s.CostUM2, IFNULL(s.CostUM1, 0) * ', vF2, ')'), CONCAT('IFNULL(s.CostUM1, 0) * ', vF2)),
+        ' AS DECIMAL(18,4)) AS CostUM2, ', IF(FIND_IN_SET('Remark', vCols), 'IFNULL(s.Remark, '''')', ''''''), ' AS Remark, ',
+        'CAST(1 AS DECIMAL(18,6)) AS Factor1, CAST(', vF2, ' AS DECIMAL(18,6)) AS Factor2 FROM `', REPLACE(vTbl, '`', '``'),
+        '` s LEFT JOIN CL_tblItemList c ON c.ItemID = s.ItemID WHERE IFNULL(s.ItemID, '''') <> ''''');
     PREPARE IM_stmt FROM @IM_sql;
     EXECUTE IM_stmt;
     DEALLOCATE PREPARE IM_stmt;

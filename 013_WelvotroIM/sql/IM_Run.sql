@@ -256,7 +256,7 @@ BEGIN
     SELECT q.*, IFNULL(l.LotNo, '') AS LotNo, IF(q.QtyUM1 = 0, 0, q.CostAmt / q.QtyUM1) AS CostUM1, IF(q.QtyUM2 = 0, 0, q.CostAmt / q.QtyUM2) AS CostUM2,
            IFNULL(c.ItemName1, '') AS ItemName1, IFNULL(c.UMID1, '') AS UMID1, IFNULL(c.UMID2, '') AS UMID2, IFNULL(c.UMID3, '') AS UMID3,
            IFNULL(c.Factor1, 1) AS Factor1, IFNULL(c.Factor3, 1) AS Factor3, IFNULL(c.iDecUM1, 2) AS iDecUM1, IFNULL(c.iDecUM2, 2) AS iDecUM2,
-           IFNULL(c.iDecUM3, 2) AS iDecUM3, IFNULL(c.IsLotSeri, 0) AS IsLotSeri, 0 AS iLocked
+           IFNULL(c.iDecUM3, 2) AS iDecUM3, IFNULL(c.IsLotSeri, 0) AS IsLotSeri, 0 AS iLocked, '' AS RSID
       FROM IM_ttLines2 q LEFT JOIN CL_tblItemList c ON c.ItemID = q.ItemID LEFT JOIN CL_tblItemLot l ON l.LotID = q.LotID
      WHERE q.QtyUM1 > 0 OR q.ItemID <> ''
      ORDER BY q.iRow;
@@ -316,16 +316,23 @@ BEGIN
     CALL IM_spInsideItem_Out();
 END //
 
--- The lines staged under SessionID by the identity labels (IdentityID) and by the scale (SS_tmpItemScale, weighed lines: IsScale; the
--- item is the first part of ViewI3ID).
+-- The lines of the identity labels scanned under SessionID (SS_frmIdentityRget, SS_frmIdentityWget: SS_tmpIdentity, a line a label with
+-- its item, store, place and weighed quantities) and of the scale (SS_tmpItemScale, weighed lines: IsScale; the item is the first part
+-- of ViewI3ID).
 CREATE PROCEDURE IM_spInsideItem_GSS(IN SessionID VARCHAR(20))
 BEGIN
     DROP TEMPORARY TABLE IF EXISTS IM_ttLines2;
     CREATE TEMPORARY TABLE IM_ttLines2 AS
-    SELECT t.RowID, t.MRowID, t.SOMRowID, t.MPMRowID, t.MOMRowID, t.EOMRowID, t.IRSRowID, t.SODRowID, t.ItemID, t.ColorID, t.SizeID, t.AbcID,
-           t.LotID, t.QtyUM1, t.QtyUM2, t.QtyUM3, t.CostAmt, t.StoreID, t.LocalID, t.IvmAcctID, t.OffAcctID, t.ProjID, t.JobID, t.CostID,
-           t.MachineID, t.SpotID, t.Remark1, t.Remark2, t.IsFixed, t.IsImp, t.IsScale, t.IdentityID, t.RdRowID, t.ViewF3ID, t.iRow
-      FROM IM_tmpEntryItem t WHERE t.SessionID = SessionID AND t.IsDel = 0 AND t.IdentityID <> '';
+    SELECT CAST(LEFT(REPLACE(UUID(), '-', ''), 20) AS CHAR(20)) AS RowID, CAST('' AS CHAR(20)) AS MRowID, s.SOmRowID AS SOMRowID,
+           CAST('' AS CHAR(20)) AS MPMRowID, CAST('' AS CHAR(20)) AS MOMRowID, CAST('' AS CHAR(20)) AS EOMRowID, CAST('' AS CHAR(20)) AS IRSRowID,
+           CAST('' AS CHAR(20)) AS SODRowID, l.ItemID, CAST('' AS CHAR(50)) AS ColorID, CAST('' AS CHAR(50)) AS SizeID, s.AbcID,
+           CAST('' AS CHAR(50)) AS LotID, s.QtyUM1, s.QtyUM2, s.QtyUM3, CAST(0 AS DECIMAL(18,4)) AS CostAmt, s.StoreID, s.LocalID,
+           IF(s.IvmAcctID = '', IFNULL(c.IvmAcctID, ''), s.IvmAcctID) AS IvmAcctID, CAST('' AS CHAR(50)) AS OffAcctID, CAST('' AS CHAR(50)) AS ProjID,
+           CAST('' AS CHAR(50)) AS JobID, CAST('' AS CHAR(50)) AS CostID, CAST('' AS CHAR(50)) AS MachineID, CAST('' AS CHAR(50)) AS SpotID,
+           CAST('' AS CHAR(250)) AS Remark1, CAST('' AS CHAR(250)) AS Remark2, FALSE AS IsFixed, FALSE AS IsImp, TRUE AS IsScale, s.IdentityID,
+           s.RdRowID, CAST('' AS CHAR(50)) AS ViewF3ID, CAST(ROW_NUMBER() OVER (ORDER BY s.CreatedDate, s.IdentityID) AS SIGNED) AS iRow
+      FROM SS_tmpIdentity s JOIN SS_tblIdentityList l ON l.IdentityID = s.IdentityID LEFT JOIN CL_tblItemList c ON c.ItemID = l.ItemID
+     WHERE s.SessionID = SessionID;
     INSERT INTO IM_ttLines2 (RowID, MRowID, SOMRowID, MPMRowID, MOMRowID, EOMRowID, IRSRowID, SODRowID, ItemID, ColorID, SizeID, AbcID, LotID,
            QtyUM1, QtyUM2, QtyUM3, CostAmt, StoreID, LocalID, IvmAcctID, OffAcctID, ProjID, JobID, CostID, MachineID, SpotID, Remark1, Remark2,
            IsFixed, IsImp, IsScale, IdentityID, RdRowID, ViewF3ID, iRow)
