@@ -503,19 +503,28 @@ Public Class IMTests
     End Sub
 
     <Fact>
-    Public Sub LabelsScannedAgain_ComeIntoTheVoucherAsLinesOfTheirItems()
+    Public Sub LabelsScannedAgain_ComeIntoVouchersTransfersAndAdjustmentsAsLinesOfTheirItems()
         Clear()
         Exec("REPLACE INTO SS_tblIdentityList (IdentityID, ItemID, StoreID, QtyUM1) VALUES ('T9MID1', '" & Item & "', '" & S1 & "', 7)")
-        Dim doc As New IM_clsInside With {.Trans = New JS_clsTrans With {.TransID = "IE"}, .iSave = 2, .SessionID = JS_Funs.JS_NewID}
-        doc.ListLoad(" WHERE (1=0)")
-        doc.ListAdd()
-        doc.ItemLoad(True)
-        ' Weighed again into S2 on the scan screen (SS_frmIdentityRget), which saves the label under the voucher's session.
-        Dim scan As New SS.SS_clsIdentityList With {.SessionID = doc.SessionID, .TransID = "IE", .IdentityID = "T9MID1", .StoreID = S2, .QtyUM1 = 6.5D}
-        Assert.True(scan.Save())
-        Assert.Equal("", doc.ItemSS_Get())
-        Assert.Equal({Item & " " & S2 & " 6.5 T9MID1"}, doc.ItemData.Rows.Cast(Of DataRow).Select(Function(r) r("ItemID") & " " & r("StoreID") & " " &
-                     CDec(r("QtyUM1")).ToString("0.##", Globalization.CultureInfo.InvariantCulture) & " " & r("IdentityID")))
+        ' Weighed again into S2 on the scan screen (SS_frmIdentityRget), which saves the label under the document's session.
+        Dim scan = Function(session As String) New SS.SS_clsIdentityList With {.SessionID = session, .TransID = "IE", .IdentityID = "T9MID1", .StoreID = S2, .QtyUM1 = 6.5D}.Save()
+        Dim lines = Function(rows As IEnumerable(Of DataRow), store As String) rows.Select(Function(r) r("ItemID") & " " & r(store) & " " &
+                        CDec(r("QtyUM1")).ToString("0.##", Globalization.CultureInfo.InvariantCulture) & " " & r("IdentityID")).ToArray()
+        Dim line = Item & " " & S2 & " 6.5 T9MID1"
+        Dim voucher As New IM_clsInside With {.Trans = New JS_clsTrans With {.TransID = "IE"}, .iSave = 2, .SessionID = JS_Funs.JS_NewID}
+        voucher.ListLoad(" WHERE (1=0)") : voucher.ListAdd() : voucher.ItemLoad(True)
+        Assert.True(scan(voucher.SessionID))
+        Assert.Equal("", voucher.ItemSS_Get())
+        Assert.Equal({line}, lines(voucher.ItemData.Rows.Cast(Of DataRow), "StoreID"))
+        Dim move As New IM_clsMove With {.Trans = New JS_clsTrans With {.TransID = "IT"}, .iSave = 2, .SessionID = JS_Funs.JS_NewID}
+        move.ListLoad(" WHERE (1=0)") : move.ListAdd() : move.ItemLoad(True)
+        Assert.True(scan(move.SessionID))
+        Assert.Equal({line}, lines({move.ItemSS_Get()}, "StoreID1"))
+        Dim adjustment As New IM_clsAlter With {.Trans = New JS_clsTrans With {.TransID = "IA"}, .iSave = 2, .SessionID = JS_Funs.JS_NewID}
+        adjustment.ListLoad(" WHERE (1=0)") : adjustment.ListAdd() : adjustment.ItemLoad(True)
+        Assert.True(scan(adjustment.SessionID))
+        Assert.Equal("", adjustment.ItemSS_Get(True))
+        Assert.Equal({line}, lines(adjustment.ItemImp.Cast(Of DataRowView).Select(Function(r) r.Row), "StoreID"))
     End Sub
 
     <Fact>

@@ -281,10 +281,18 @@ BEGIN
     DROP TEMPORARY TABLE IF EXISTS IM_ttGet;
 END //
 
--- The lines that the identity codes scanned under SessionID stand for (SS_tblIdentity when SS keeps them; none otherwise).
+-- The lines of the identity labels scanned under SessionID (SS_frmIdentityRget: SS_tmpIdentity), out of the store each was scanned in.
 CREATE PROCEDURE IM_spMoveItem_GSS(IN SessionID VARCHAR(20), IN TransID VARCHAR(10))
 BEGIN
-    CALL IM_spMoveItem_Out('FROM IM_tmpMoveItem q WHERE q.SessionID = ? AND q.IsDel = 0 AND q.IdentityID <> ''''', SessionID, '');
+    DROP TEMPORARY TABLE IF EXISTS IM_ttGet;
+    CREATE TEMPORARY TABLE IM_ttGet LIKE IM_tblMoveItem;
+    INSERT INTO IM_ttGet (RowID, SOMRowID, ItemID, AbcID, QtyUM1, QtyUM2, QtyUM3, StoreID1, LocalID1, IvmAcctID, IsScale, IdentityID, RdRowID, iRow)
+    SELECT LEFT(REPLACE(UUID(), '-', ''), 20), s.SOmRowID, l.ItemID, s.AbcID, s.QtyUM1, s.QtyUM2, s.QtyUM3, s.StoreID, s.LocalID,
+           IF(s.IvmAcctID = '', IFNULL(c.IvmAcctID, ''), s.IvmAcctID), 1, s.IdentityID, s.RdRowID, ROW_NUMBER() OVER (ORDER BY s.CreatedDate, s.IdentityID)
+      FROM SS_tmpIdentity s JOIN SS_tblIdentityList l ON l.IdentityID = s.IdentityID LEFT JOIN CL_tblItemList c ON c.ItemID = l.ItemID
+     WHERE s.SessionID = SessionID;
+    CALL IM_spMoveItem_Out('FROM IM_ttGet q WHERE q.MRowID = ?', '', ', '''' AS RSID');
+    DROP TEMPORARY TABLE IF EXISTS IM_ttGet;
 END //
 
 -- The lines of document DataID, taken over as new lines of the transfer being entered (EntryID its SessionID).

@@ -300,7 +300,7 @@ BEGIN
         'IFNULL(l.LotNo, '''') AS LotNo, IF(q.QtyUM1 = 0, 0, q.CostAmt / q.QtyUM1) AS CostUM1, IF(q.QtyUM2 = 0, 0, q.CostAmt / q.QtyUM2) AS CostUM2, ',
         'IFNULL(c.ItemName1, '''') AS ItemName1, IFNULL(c.UMID1, '''') AS UMID1, IFNULL(c.UMID2, '''') AS UMID2, IFNULL(c.UMID3, '''') AS UMID3, ',
         'IFNULL(c.Factor1, 1) AS Factor1, IFNULL(c.Factor3, 1) AS Factor3, IFNULL(c.iDecUM1, 2) AS iDecUM1, IFNULL(c.iDecUM2, 2) AS iDecUM2, ',
-        'IFNULL(c.iDecUM3, 2) AS iDecUM3, IFNULL(c.IsLotSeri, 0) AS IsLotSeri, 0 AS iLocked, '''' AS CellHint ', ' FROM (SELECT q.* ', `From`, ') q',
+        'IFNULL(c.iDecUM3, 2) AS iDecUM3, IFNULL(c.IsLotSeri, 0) AS IsLotSeri, 0 AS iLocked, '''' AS CellHint, '''' AS RSID ', ' FROM (SELECT q.* ', `From`, ') q',
         ' LEFT JOIN CL_tblItemList c ON c.ItemID = q.ItemID LEFT JOIN CL_tblItemLot l ON l.LotID = q.LotID ORDER BY q.IsImp, q.iRow');
     PREPARE IM_stmt FROM @IM_sql;
     EXECUTE IM_stmt USING @IM_arg;
@@ -335,11 +335,20 @@ BEGIN
     DROP TEMPORARY TABLE IF EXISTS IM_ttAlt;
 END //
 
--- The lines staged under SessionID with an identity code (IsImp side).
+-- The lines of the identity labels scanned under SessionID (SS_frmIdentityRget: SS_tmpIdentity), as lines in (IsImp) or out.
 CREATE PROCEDURE IM_spAlterItem_GSS(IN SessionID VARCHAR(20), IN IsImp BOOLEAN)
 BEGIN
-    CALL IM_spAlterItem_Out(CONCAT('FROM IM_tmpAlterItem q WHERE q.SessionID = ? AND q.IsDel = 0 AND q.IdentityID <> '''' AND q.IsImp = ',
-        IF(IFNULL(IsImp, 0), '1', '0')), SessionID);
+    DROP TEMPORARY TABLE IF EXISTS IM_ttAltS;
+    CREATE TEMPORARY TABLE IM_ttAltS LIKE IM_tmpAlterItem;
+    INSERT INTO IM_ttAltS (SessionID, RowID, SOMRowID, ItemID, AbcID, QtyUM1, QtyUM2, QtyUM3, StoreID, LocalID, IvmAcctID, IsScale, IsImp,
+           IdentityID, RdRowID, iRow)
+    SELECT SessionID, LEFT(REPLACE(UUID(), '-', ''), 20), s.SOmRowID, l.ItemID, s.AbcID, s.QtyUM1, s.QtyUM2, s.QtyUM3, s.StoreID, s.LocalID,
+           IF(s.IvmAcctID = '', IFNULL(c.IvmAcctID, ''), s.IvmAcctID), 1, IFNULL(IsImp, 0), s.IdentityID, s.RdRowID,
+           ROW_NUMBER() OVER (ORDER BY s.CreatedDate, s.IdentityID)
+      FROM SS_tmpIdentity s JOIN SS_tblIdentityList l ON l.IdentityID = s.IdentityID LEFT JOIN CL_tblItemList c ON c.ItemID = l.ItemID
+     WHERE s.SessionID = SessionID;
+    CALL IM_spAlterItem_Out('FROM IM_ttAltS q WHERE q.SessionID = ?', SessionID);
+    DROP TEMPORARY TABLE IF EXISTS IM_ttAltS;
 END //
 
 CREATE PROCEDURE IM_spAlterItem_IHR(IN DataID VARCHAR(20), IN EntryID VARCHAR(20))
