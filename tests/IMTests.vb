@@ -503,10 +503,10 @@ Public Class IMTests
     End Sub
 
     <Fact>
-    Public Sub LabelsScannedAgain_ComeIntoVouchersTransfersAndAdjustmentsAsLinesOfTheirItems()
+    Public Sub LabelsScanned_ComeIntoVouchersTransfersAdjustmentsAndCountsAsLinesOfTheirItems()
         Clear()
         Exec("REPLACE INTO SS_tblIdentityList (IdentityID, ItemID, StoreID, QtyUM1) VALUES ('T9MID1', '" & Item & "', '" & S1 & "', 7)")
-        ' Weighed again into S2 on the scan screen (SS_frmIdentityRget), which saves the label under the document's session.
+        ' Weighed again (SS_frmIdentityRget) or counted (SS_frmIdentityRec) into S2: the scan screen saves the label under the document's session.
         Dim scan = Function(session As String) New SS.SS_clsIdentityList With {.SessionID = session, .TransID = "IE", .IdentityID = "T9MID1", .StoreID = S2, .QtyUM1 = 6.5D}.Save()
         Dim lines = Function(rows As IEnumerable(Of DataRow), store As String) rows.Select(Function(r) r("ItemID") & " " & r(store) & " " &
                         CDec(r("QtyUM1")).ToString("0.##", Globalization.CultureInfo.InvariantCulture) & " " & r("IdentityID")).ToArray()
@@ -525,6 +525,11 @@ Public Class IMTests
         Assert.True(scan(adjustment.SessionID))
         Assert.Equal("", adjustment.ItemSS_Get(True))
         Assert.Equal({line}, lines(adjustment.ItemImp.Cast(Of DataRowView).Select(Function(r) r.Row), "StoreID"))
+        Dim count As New IM_clsRecord With {.iSave = 2, .SessionID = JS_Funs.JS_NewID}
+        count.ListLoad(" WHERE (1=0)") : count.ListAdd() : count.ItemLoad(True)
+        Assert.True(scan(count.SessionID))
+        count.ItemSS_Get()
+        Assert.Equal({line}, lines(count.ItemData.Rows.Cast(Of DataRow), "StoreID"))
     End Sub
 
     <Fact>

@@ -477,9 +477,18 @@ BEGIN
     END IF;
 END //
 
+-- The lines of the identity labels counted under SessionID (SS_frmIdentityRec: SS_tmpIdentity), in the store each was scanned into.
 CREATE PROCEDURE IM_spRecordItem_GSS(IN SessionID VARCHAR(20))
 BEGIN
-    CALL IM_spRecordItem_Out('FROM IM_tmpRecordItem q WHERE q.SessionID = ? AND q.IsDel = 0 AND q.IdentityID <> ''''', SessionID);
+    DROP TEMPORARY TABLE IF EXISTS IM_ttRecS;
+    CREATE TEMPORARY TABLE IM_ttRecS LIKE IM_tmpRecordItem;
+    INSERT INTO IM_ttRecS (SessionID, RowID, ItemID, AbcID, IdentityID, SOmRowID, QtyUM1, QtyUM2, QtyUM3, StoreID, LocalID, IvmAcctID, IsScale, iRow)
+    SELECT SessionID, LEFT(REPLACE(UUID(), '-', ''), 20), l.ItemID, s.AbcID, s.IdentityID, s.SOmRowID, s.QtyUM1, s.QtyUM2, s.QtyUM3, s.StoreID,
+           s.LocalID, IF(s.IvmAcctID = '', IFNULL(c.IvmAcctID, ''), s.IvmAcctID), 1, ROW_NUMBER() OVER (ORDER BY s.CreatedDate, s.IdentityID)
+      FROM SS_tmpIdentity s JOIN SS_tblIdentityList l ON l.IdentityID = s.IdentityID LEFT JOIN CL_tblItemList c ON c.ItemID = l.ItemID
+     WHERE s.SessionID = SessionID;
+    CALL IM_spRecordItem_Out('FROM IM_ttRecS q WHERE q.SessionID = ?', SessionID);
+    DROP TEMPORARY TABLE IF EXISTS IM_ttRecS;
 END //
 
 CREATE PROCEDURE IM_spRecordItem_Imp(IN OutputName VARCHAR(100))
