@@ -300,7 +300,7 @@ BEGIN
         'IFNULL(l.LotNo, '''') AS LotNo, IF(q.QtyUM1 = 0, 0, q.CostAmt / q.QtyUM1) AS CostUM1, IF(q.QtyUM2 = 0, 0, q.CostAmt / q.QtyUM2) AS CostUM2, ',
         'IFNULL(c.ItemName1, '''') AS ItemName1, IFNULL(c.UMID1, '''') AS UMID1, IFNULL(c.UMID2, '''') AS UMID2, IFNULL(c.UMID3, '''') AS UMID3, ',
         'IFNULL(c.Factor1, 1) AS Factor1, IFNULL(c.Factor3, 1) AS Factor3, IFNULL(c.iDecUM1, 2) AS iDecUM1, IFNULL(c.iDecUM2, 2) AS iDecUM2, ',
-        'IFNULL(c.iDecUM3, 2) AS iDecUM3, IFNULL(c.IsLotSeri, 0) AS IsLotSeri, 0 AS iLocked, '''' AS CellHint ', ' FROM (SELECT q.* ', `From`, ') q',
+        'IFNULL(c.iDecUM3, 2) AS iDecUM3, IFNULL(c.IsLotSeri, 0) AS IsLotSeri, 0 AS iLocked, '''' AS CellHint, '''' AS RSID ', ' FROM (SELECT q.* ', `From`, ') q',
         ' LEFT JOIN CL_tblItemList c ON c.ItemID = q.ItemID LEFT JOIN CL_tblItemLot l ON l.LotID = q.LotID ORDER BY q.IsImp, q.iRow');
     PREPARE IM_stmt FROM @IM_sql;
     EXECUTE IM_stmt USING @IM_arg;
@@ -335,11 +335,20 @@ BEGIN
     DROP TEMPORARY TABLE IF EXISTS IM_ttAlt;
 END //
 
--- The lines staged under SessionID with an identity code (IsImp side).
+-- The lines of the identity labels scanned under SessionID (SS_frmIdentityRget: SS_tmpIdentity), as lines in (IsImp) or out.
 CREATE PROCEDURE IM_spAlterItem_GSS(IN SessionID VARCHAR(20), IN IsImp BOOLEAN)
 BEGIN
-    CALL IM_spAlterItem_Out(CONCAT('FROM IM_tmpAlterItem q WHERE q.SessionID = ? AND q.IsDel = 0 AND q.IdentityID <> '''' AND q.IsImp = ',
-        IF(IFNULL(IsImp, 0), '1', '0')), SessionID);
+    DROP TEMPORARY TABLE IF EXISTS IM_ttAltS;
+    CREATE TEMPORARY TABLE IM_ttAltS LIKE IM_tmpAlterItem;
+    INSERT INTO IM_ttAltS (SessionID, RowID, SOMRowID, ItemID, AbcID, QtyUM1, QtyUM2, QtyUM3, StoreID, LocalID, IvmAcctID, IsScale, IsImp,
+           IdentityID, RdRowID, iRow)
+    SELECT SessionID, LEFT(REPLACE(UUID(), '-', ''), 20), s.SOmRowID, l.ItemID, s.AbcID, s.QtyUM1, s.QtyUM2, s.QtyUM3, s.StoreID, s.LocalID,
+           IF(s.IvmAcctID = '', IFNULL(c.IvmAcctID, ''), s.IvmAcctID), 1, IFNULL(IsImp, 0), s.IdentityID, s.RdRowID,
+           ROW_NUMBER() OVER (ORDER BY s.CreatedDate, s.IdentityID)
+      FROM SS_tmpIdentity s JOIN SS_tblIdentityList l ON l.IdentityID = s.IdentityID LEFT JOIN CL_tblItemList c ON c.ItemID = l.ItemID
+     WHERE s.SessionID = SessionID;
+    CALL IM_spAlterItem_Out('FROM IM_ttAltS q WHERE q.SessionID = ?', SessionID);
+    DROP TEMPORARY TABLE IF EXISTS IM_ttAltS;
 END //
 
 CREATE PROCEDURE IM_spAlterItem_IHR(IN DataID VARCHAR(20), IN EntryID VARCHAR(20))
@@ -468,9 +477,18 @@ BEGIN
     END IF;
 END //
 
+-- The lines of the identity labels counted under SessionID (SS_frmIdentityRec: SS_tmpIdentity), in the store each was scanned into.
 CREATE PROCEDURE IM_spRecordItem_GSS(IN SessionID VARCHAR(20))
 BEGIN
-    CALL IM_spRecordItem_Out('FROM IM_tmpRecordItem q WHERE q.SessionID = ? AND q.IsDel = 0 AND q.IdentityID <> ''''', SessionID);
+    DROP TEMPORARY TABLE IF EXISTS IM_ttRecS;
+    CREATE TEMPORARY TABLE IM_ttRecS LIKE IM_tmpRecordItem;
+    INSERT INTO IM_ttRecS (SessionID, RowID, ItemID, AbcID, IdentityID, SOmRowID, QtyUM1, QtyUM2, QtyUM3, StoreID, LocalID, IvmAcctID, IsScale, iRow)
+    SELECT SessionID, LEFT(REPLACE(UUID(), '-', ''), 20), l.ItemID, s.AbcID, s.IdentityID, s.SOmRowID, s.QtyUM1, s.QtyUM2, s.QtyUM3, s.StoreID,
+           s.LocalID, IF(s.IvmAcctID = '', IFNULL(c.IvmAcctID, ''), s.IvmAcctID), 1, ROW_NUMBER() OVER (ORDER BY s.CreatedDate, s.IdentityID)
+      FROM SS_tmpIdentity s JOIN SS_tblIdentityList l ON l.IdentityID = s.IdentityID LEFT JOIN CL_tblItemList c ON c.ItemID = l.ItemID
+     WHERE s.SessionID = SessionID;
+    CALL IM_spRecordItem_Out('FROM IM_ttRecS q WHERE q.SessionID = ?', SessionID);
+    DROP TEMPORARY TABLE IF EXISTS IM_ttRecS;
 END //
 
 CREATE PROCEDURE IM_spRecordItem_Imp(IN OutputName VARCHAR(100))
@@ -881,10 +899,25 @@ BEGIN
      ORDER BY i.ItemID;
 END //
 
+-- The lines of the Excel sheet that AP_ImportExcel saved as z<OutputName>_IM_tmpEvaluteItem (ItemID, CostUM1 and any of ColorID, SizeID,
+-- CostUM2, Factor2, Remark), with the columns of IM_spEvaluteItem_Load: Factor2 as the sheet gives it, else CostUM2 / CostUM1, else 1.
 CREATE PROCEDURE IM_spEvaluteItem_Imp(IN OutputName VARCHAR(100))
 BEGIN
-    SET @IM_sql = CONCAT('SELECT s.*, IFNULL(c.ItemName1, '''') AS ItemName1, IFNULL(c.UMID1, '''') AS UMID1, IFNULL(c.UMID2, '''') AS UMID2 FROM `',
-        REPLACE(CONCAT('z', IFNULL(OutputName, ''), '_IM_tmpEvaluteItem'), '`', '``'), '` s LEFT JOIN CL_tblItemList c ON c.ItemID = s.ItemID');
+    DECLARE vTbl VARCHAR(200) DEFAULT CONCAT('z', IFNULL(OutputName, ''), '_IM_tmpEvaluteItem');
+    DECLARE vCols TEXT;
+    DECLARE vF2 TEXT;
+    SELECT IFNULL(GROUP_CONCAT(c.COLUMN_NAME), '') INTO vCols FROM information_schema.COLUMNS c
+     WHERE c.TABLE_SCHEMA = DATABASE() AND c.TABLE_NAME = vTbl;
+    SET vF2 = IF(FIND_IN_SET('Factor2', vCols), 'IFNULL(s.Factor2, 1)',
+              IF(FIND_IN_SET('CostUM2', vCols), 'IF(IFNULL(s.CostUM1, 0) = 0, 1, IFNULL(s.CostUM2, 0) / s.CostUM1)', '1'));
+    SET @IM_sql = CONCAT('SELECT s.ItemID, IFNULL(c.ItemName1, '''') AS ItemName1, ',
+        IF(FIND_IN_SET('ColorID', vCols), 'IFNULL(s.ColorID, '''')', ''''''), ' AS ColorID, ',
+        IF(FIND_IN_SET('SizeID', vCols), 'IFNULL(s.SizeID, '''')', ''''''), ' AS SizeID, ',
+        'IFNULL(c.UMID1, '''') AS UMID1, IFNULL(c.UMID2, '''') AS UMID2, CAST(IFNULL(s.CostUM1, 0) AS DECIMAL(18,4)) AS CostUM1, ',
+        'CAST(', IF(FIND_IN_SET('CostUM2', vCols), CONCAT('IFNULL(s.CostUM2, IFNULL(s.CostUM1, 0) * ', vF2, ')'), CONCAT('IFNULL(s.CostUM1, 0) * ', vF2)),
+        ' AS DECIMAL(18,4)) AS CostUM2, ', IF(FIND_IN_SET('Remark', vCols), 'IFNULL(s.Remark, '''')', ''''''), ' AS Remark, ',
+        'CAST(1 AS DECIMAL(18,6)) AS Factor1, CAST(', vF2, ' AS DECIMAL(18,6)) AS Factor2 FROM `', REPLACE(vTbl, '`', '``'),
+        '` s LEFT JOIN CL_tblItemList c ON c.ItemID = s.ItemID WHERE IFNULL(s.ItemID, '''') <> ''''');
     PREPARE IM_stmt FROM @IM_sql;
     EXECUTE IM_stmt;
     DEALLOCATE PREPARE IM_stmt;
