@@ -59,8 +59,13 @@ Public Class PMTests
         Session.Press(reopened, "btnPrint")
         timer.Dispose()
         If failed IsNot Nothing Then Throw failed
-        Dim preview = reopened.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single()
-        Assert.Equal(choice, preview.ParaFR.ReportID)
+        Return Preview(reopened, choice)
+    End Function
+
+    ' The text that the screen's print preview of report shows.
+    Private Shared Function Preview(screen As Form, report As String) As String
+        Dim shown = screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single()
+        Assert.Equal(report, shown.ParaFR.ReportID)
         Dim texts As New List(Of String)
         Dim walk As Action(Of Control) = Sub(c)
                                              If TypeOf c Is DataGridView Then texts.AddRange(CType(c, DataGridView).Rows.Cast(Of DataGridViewRow).SelectMany(Function(r) r.Cells.Cast(Of DataGridViewCell).Select(Function(x) CStr(If(x.FormattedValue, "")))))
@@ -69,9 +74,40 @@ Public Class PMTests
                                                  walk(child)
                                              Next
                                          End Sub
-        walk(preview)
+        walk(shown)
         Return String.Join(" ", texts)
     End Function
+
+    ' Does work on the dialog of type T that open shows, as the user does; one left open is cancelled.
+    Private Shared Sub OnDialog(Of T As Form)(work As Action(Of T), open As Action)
+        Dim failed As Exception = Nothing
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   Dim f = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible)
+                                   If f Is Nothing Then Return
+                                   timer.Stop()
+                                   Try
+                                       work(f)
+                                   Catch ex As Exception
+                                       failed = ex
+                                   End Try
+                                   If f.Visible AndAlso f.Modal AndAlso f.DialogResult = DialogResult.None Then
+                                       If TypeOf f Is JS_Form Then CType(CObj(f), JS_Form).iStatus = 1
+                                       f.DialogResult = DialogResult.Cancel
+                                   End If
+                               End Sub
+        timer.Start()
+        open()
+        timer.Dispose()
+        If failed IsNot Nothing Then Throw failed
+    End Sub
+
+    ' Clicks the screen's own button of that name (one in its tools flyout), as the user does.
+    Private Shared Sub Click(screen As Form, name As String)
+        Dim button = Session.Find(Of Control)(screen, name)
+        Assert.True(button.Enabled, name & " is disabled")
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(button, {EventArgs.Empty})
+    End Sub
 
     ' A vendor (also the staff), an item with its store and unit, the accounts the receipt's header asks for; the vendor's receipts
     ' cleared.
@@ -399,15 +435,55 @@ Public Class PMTests
         Assert.Equal({"2 0", "2 5", "2 8"}, {stock(1), stock(2), stock(3)})
     End Sub
 
-    ' The cash payment of a receipt (PI's CP) prints by its number: the print's session holds no voucher.
+    ' A receipt paid in cash from its tools (PI's CP): refused while the cash account holds less than the receipt's total, then saved
+    ' with its payer, printed by its number, and listed on the cash payments' screen (CP).
     <Fact>
-    Public Sub CashPayment_PrintsItsVoucherByNumber()
+    Public Sub CashPayment_FromTheReceiptWaitsForTheCashThenSavesAndPrints()
         Clear()
+        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount, OrglID) VALUES ('111T9M', 'Tiền mặt mua thử', 1, 'VND')")
+        Exec("INSERT IGNORE INTO CL_tblPRTypeList (PRTypeID, PRTypeName1, iPRType) VALUES ('T9MC', 'Chi mua thử', 2)")
+        Exec("DELETE FROM GA_tblEntryDetail WHERE AccountID = '111T9M'")
+        Exec("DELETE FROM GA_tblEntry WHERE DocumentID = 'T9MCP1'")
+        JS_dtAcct = Nothing
         Dim receipt = SavedDoc("PI", 2D, 25000D)
-        Exec("DELETE d, e FROM GA_tblEntry e LEFT JOIN GA_tblEntryDetail d ON d.MRowID = e.MRowID WHERE e.DocumentID = 'T9MCP1'")
-        Exec("CALL PM_spReceive_CP('CP', '" & receipt & "', '1111', 'T9MCP1', CURDATE(), 50000, '', '" & Vendor & "', '', 'Chi thử', '', 'ADMIN', '', 0, 0, 0)")
-        Exec("CALL CB_prtVoucher('T9MNONE', 'T9MCP1', '" & JS_OutputName & "')")
-        Assert.Equal({"331 50000 0", "1111 0 50000"}, Rows("SELECT CONCAT(AccountID, ' ', ROUND(Debit), ' ', ROUND(Credit)) FROM `z" & JS_OutputName & "_CB_tmpVoucher` WHERE DocumentID = 'T9MCP1' ORDER BY Debit DESC"))
+        Dim screen = Session.Open("PI")
+        Pick(screen, "MRowID", receipt)
+        Dim saved = Function() Rows("SELECT CONCAT(e.DocumentID, ' ', c.Payer, ' ', ROUND(c.BaseAmt)) FROM CB_tblVoucher c JOIN GA_tblEntry e ON e.MRowID = c.MRowID WHERE c.CashAcctID = '111T9M'")
+        OnDialog(Of Welvotro.PM.PM_frmReceiveCP)(Sub(f)
+                                                     Session.Enter(f, "cmbCashAcctID", "111T9M")
+                                                     Session.Enter(f, "cmbPRTypeID", "T9MC")
+                                                     Session.Enter(f, "slkPayerID", Vendor)
+                                                     If Session.Find(Of Control)(f, "txtDocumentID").Enabled Then Session.Enter(f, "txtDocumentID", "T9MCP1")
+                                                     Session.Press(f, "btnSave")
+                                                     Assert.Equal("Số dư tài khoản tiền không đủ để chi.", Session.Find(Of Control)(f, "lblMsg").Text)
+                                                     Assert.Empty(saved())
+                                                     Exec("INSERT INTO GA_tblEntryDetail (RowID, MRowID, AccountID, Debit) VALUES ('T9MCASH', '" & receipt & "', '111T9M', 50000)")
+                                                     Session.Press(f, "btnSave")
+                                                 End Sub, Sub() Click(screen, "btnCP"))
+        Dim voucher = saved().Single()
+        Assert.EndsWith(" Nhà cung cấp thử 50000", voucher)
+        Assert.Contains("Nhà cung cấp thử", Preview(screen, "CP"))
+        Dim list = Session.Find(Of GridView)(Session.Open("CP"), "dgvList")
+        Dim row = Enumerable.Range(0, list.RowCount).Single(Function(n) CStr(list.GetRowCellValue(n, "DocumentID")) = voucher.Split(" "c)(0))
+        Assert.Equal("Nhà cung cấp thử", list.GetRowCellValue(row, "Payer"))
+    End Sub
+
+    ' A bank payment's list of beneficiaries (BP's print, UList) shows whom it pays, into the bank account the vendor uses.
+    <Fact>
+    Public Sub BankPayment_PrintsItsListOfBeneficiaries()
+        Clear()
+        Exec("DELETE FROM CL_tblObjectBank WHERE ObjectID = '" & Vendor & "'")
+        Exec("INSERT INTO CL_tblObjectBank (MRowID, ObjectID, BankNo, BankName, IsDefault) VALUES ('T9MBANK', '" & Vendor & "', '0199T9M', 'Ngân hàng mua thử', 1)")
+        Exec("DELETE FROM GA_tblEntry WHERE DocumentID = 'T9MBP1'")
+        Dim receipt = SavedDoc("PI", 3D, 10000D)
+        Exec("CALL PM_spReceive_CP('BP', '" & receipt & "', '112T9M', 'T9MBP1', CURDATE(), 30000, '', '" & Vendor & "', '', 'Trả thử', '', 'ADMIN', '', 0, 0, 0)")
+        Dim screen = Session.Open("BP")
+        Pick(screen, "DocumentID", "T9MBP1")
+        OnDialog(Of Welvotro.CB.CB_prtVoucherBP)(Sub(f)
+                                                     Session.Enter(f, "optPrint", "UList")
+                                                     Session.Press(f, "btnPrint")
+                                                 End Sub, Sub() Session.Press(screen, "btnPrint"))
+        Assert.Contains("T9MBP1 " & Today.ToString("d") & " Nhà cung cấp thử 0199T9M Ngân hàng mua thử Trả thử 30", Preview(screen, "UList"))
     End Sub
 
     ' A production plan's line offers a request and an order what the requests, or the orders, have not yet taken of it.

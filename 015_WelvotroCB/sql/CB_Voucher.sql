@@ -168,6 +168,30 @@ BEGIN
     CALL CB_prtVoucher1(EntryID, SessionID, OutputName);
 END //
 
+-- The list of beneficiaries (CB_prtVoucherBP's UList) of the vouchers picked under SessionID, or of voucher number EntryID: each line
+-- paid out (its debit) with its beneficiary (the line's object, else the voucher's) and the bank account paid into (the line's, else
+-- the voucher's, else the beneficiary's default one): z<OutputName>_CB_tmpVoucherList.
+CREATE PROCEDURE CB_prtVoucher2(IN EntryID VARCHAR(50), IN SessionID VARCHAR(20), IN OutputName VARCHAR(100))
+BEGIN
+    SET @CB_tbl = CONCAT('`z', REPLACE(IFNULL(OutputName, ''), '`', '``'), '_CB_tmpVoucherList`');
+    SET @CB_sql = CONCAT('DROP TABLE IF EXISTS ', @CB_tbl);
+    PREPARE CB_stmt FROM @CB_sql; EXECUTE CB_stmt; DEALLOCATE PREPARE CB_stmt;
+    SET @CB_sql = CONCAT('CREATE TABLE ', @CB_tbl, ' AS SELECT x.MRowID, x.DocumentID, x.DocumentDate, x.BranchID, x.ObjectID, ',
+        'IFNULL(NULLIF(b.OwnerName, ''''), IFNULL(o.ObjectName1, '''')) AS ObjectName1, IFNULL(b.BankNo, '''') AS BankNo, ',
+        'IFNULL(b.BankName, '''') AS BankName, IFNULL(b.BankBranch, '''') AS BankBranch, x.OrglID, x.OrglAmt, x.BaseAmt, x.Remark1, x.iRow ',
+        'FROM (SELECT e.MRowID, e.DocumentID, e.DocumentDate, e.BranchID, IF(d.DebtObjID <> '''', d.DebtObjID, e.ObjectID) AS ObjectID, ',
+        'COALESCE(NULLIF(d.BankRowID, ''''), NULLIF(v.BankRowID, ''''), (SELECT MIN(k.MRowID) FROM CL_tblObjectBank k ',
+        'WHERE k.ObjectID = IF(d.DebtObjID <> '''', d.DebtObjID, e.ObjectID) AND k.IsDefault = 1)) AS BankRowID, ',
+        'd.OrglID, d.OrglAmt, d.Debit AS BaseAmt, IF(d.Remark1 <> '''', d.Remark1, e.Memo1) AS Remark1, d.iRow ',
+        'FROM GA_tblEntry e JOIN GA_tblEntryDetail d ON d.MRowID = e.MRowID AND d.SessionID = '''' AND d.Debit <> 0 ',
+        'LEFT JOIN GA_tblEntryDev v ON v.MRowID = e.MRowID AND v.SessionID = '''' ',
+        'WHERE e.MRowID IN (SELECT s.MRowID FROM CZ_tblSelectedList s WHERE s.SessionID = ?) OR (? <> '''' AND e.DocumentID = ?)) x ',
+        'LEFT JOIN CL_tblObjectList o ON o.ObjectID = x.ObjectID LEFT JOIN CL_tblObjectBank b ON b.MRowID = x.BankRowID ',
+        'ORDER BY x.DocumentDate, x.DocumentID, x.iRow');
+    SET @CB_Session = IFNULL(SessionID, ''), @CB_Entry = IFNULL(EntryID, '');
+    PREPARE CB_stmt FROM @CB_sql; EXECUTE CB_stmt USING @CB_Session, @CB_Entry, @CB_Entry; DEALLOCATE PREPARE CB_stmt;
+END //
+
 DELIMITER ;
 
 DELIMITER //
