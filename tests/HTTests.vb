@@ -4,7 +4,8 @@ Imports DevExpress.XtraGrid.Views.Grid
 ' the clock's scans fetched from an attendance server (a database on this server, as its server row names) and worked into days
 ' (HT31, HT39), the monthly totals (HT98) and the monthly time sheet (HT62) from the sheets' lines, and the shift list (HTS) with
 ' the default shifts (HT42), the shift plan (HTW), overtime (HTO), HTH's day columns, piece rates (HTP), series ratios (HTCS), leave
-' adjustments and rules (HT58, HT59), HT35's corrected scans and the reports (HT61, HT68, HT72, HT63-HT81). Employees, the department and the scans are put in as rows.
+' adjustments and rules (HT58, HT59), HT35's corrected scans, HT36's days worked, item ratios (HTCI), bonus lines (HTB), HTW's and HTO's Excel
+' sheets and the reports (HT61, HT68, HT72, HT63-HT81). Employees, the department and the scans are put in as rows.
 <Collection("Program")>
 Public Class HTTests
     Private Shared Sub Exec(sql As String)
@@ -31,7 +32,7 @@ Public Class HTTests
     ' on time pay; no sheets, scans or results.
     Private Shared Sub Rows()
         For Each t In {"HT_tblTimeDetail", "HT_tblTime", "HT_tblMachineTime1", "HT_tblMachineWork", "HT_tblMaster", "HT_tblShiftDefault", "HT_tblTimeOver", "HT_tblTimeOverDetail",
-                       "HT_tblShiftVert", "HT_tblShiftVertDetail", "HT_tblItem", "HT_tblItemDetail", "HT_tblItemEmp", "HT_tblConvertSeries", "HT_tblSeniorDay", "HT_tblSeniorAdj"}
+                       "HT_tblShiftVert", "HT_tblShiftVertDetail", "HT_tblItem", "HT_tblItemDetail", "HT_tblItemEmp", "HT_tblConvertSeries", "HT_tblConvertItem", "HT_tblSeniorDay", "HT_tblSeniorAdj"}
             Exec("DELETE FROM " & t)
         Next
         Exec("DELETE FROM HT_tblShiftList WHERE ShiftID LIKE 'HTT%'")
@@ -455,5 +456,84 @@ Public Class HTTests
         grid.SetRowCellValue(0, "ShiftID", "HTT8") : grid.SetRowCellValue(0, "WorkHour", 7.5D)
         Session.Press(sc, "btnSave")
         Assert.Equal("HTT8:7.50:1", CStr(Scalar("SELECT GROUP_CONCAT(ShiftID, ':', WorkHour, ':', IsFixed) FROM HT_tblMachineTime1")))
+    End Sub
+    ' HT36's days worked of the employee found: in and out, and the first and last scan between them (lunch out and back).
+    <Fact>
+    Public Sub MachineTimeView_ShowsTheDaysWorkedWithTheScansBetweenInAndOut()
+        Rows()
+        Dim d = "'" & Day1.ToString("yyyy-MM-dd") & "'"
+        Exec("INSERT INTO HT_tblMachineWork (EmpRowID, WorkDate, ShiftID, TimeIn, TimeOut, ScanCount, WorkHour, LateMin) VALUES ('HTT1', " & d & ", 'HTT8', " & d & " + INTERVAL 8 HOUR, " &
+             d & " + INTERVAL 17 HOUR, 4, 8, 0), ('HTT2', " & d & ", 'HTT8', NULL, NULL, 1, 0, 0)")
+        Exec("INSERT INTO HT_tblMachineTime1 (EmpID, ScanTime, WorkDate) SELECT 'HTT1', " & d & " + INTERVAL h HOUR, " & d & " FROM (SELECT 8 AS h UNION SELECT 12 UNION SELECT 13 UNION SELECT 17) x")
+        Dim sc = Session.Open("HT36")
+        Dim find = Session.Find(Of JS_FindBar)(sc, "JS_FindBar1"), by = Session.Find(Of GridView)(find, "dgvList")
+        by.SetRowCellValue(Enumerable.Range(0, by.RowCount).First(Function(i) CStr(by.GetRowCellValue(i, "DataFind")) = "EmpID"), "DataValue", "HTT1")
+        find.Find()
+        Dim grid = Session.Find(Of GridView)(sc, "dgvList")
+        Assert.Equal(1, grid.RowCount)
+        Assert.Equal({"08:00", "12:00", "13:00", "17:00", CStr(Day1.DayOfWeek + 1), "8.00"}, {"ScanTime1", "ScanTime2", "ScanTime3", "ScanTime4", "iWeek", "WorkHour"}.Select(
+                     Function(c) If(TypeOf grid.GetRowCellValue(0, c) Is Date, CDate(grid.GetRowCellValue(0, c)).ToString("HH:mm"), CStr(grid.GetRowCellValue(0, c)))))
+    End Sub
+
+    ' HTCI's item converted to another with its ratio, saved from the grid and shown again with the other item's name.
+    <Fact>
+    Public Sub ConvertItem_SavesTheRatioToAnotherItem()
+        Rows()
+        Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1) VALUES ('HTTI1', 'Hàng một'), ('HTTI2', 'Hàng hai')")
+        Dim sc = Session.Open("HTCI")
+        Session.Find(Of JS_FindBar)(sc, "JS_FindBar1").Find()
+        Session.Press(sc, "btnEdit")
+        Dim item = CType(Session.Find(Of Object)(sc, "ListData"), DataTable).Rows.Cast(Of DataRow).Single(Function(x) CStr(x("ItemID1")) = "HTTI1")
+        item("ItemID2") = "HTTI2" : item("Ratio") = 2.5D
+        Session.Press(sc, "btnSave")
+        Assert.Equal("HTTI1:HTTI2:2.500000", CStr(Scalar("SELECT GROUP_CONCAT(ItemID1, ':', ItemID2, ':', Ratio) FROM HT_tblConvertItem")))
+        Assert.Equal("Hàng hai", CStr(CType(Session.Find(Of Object)(sc, "ListData"), DataTable).Rows.Cast(Of DataRow).Single(Function(x) CStr(x("ItemID1")) = "HTTI1")("ItemName2")))
+    End Sub
+
+    ' HTB's bonus line: the employee and shift picked in its grid give the employee's row and one unit of the shift, saved and listed.
+    <Fact>
+    Public Sub TimeBonus_PickedShiftCountsOneUnitAndComesBack()
+        Rows()
+        Dim sc = Session.Open("HTB")
+        Session.Press(sc, "btnAdd")
+        Session.Enter(sc, "slkDepartID", "HTTD") : Session.Enter(sc, "txtMemo1", "Công bù")
+        Session.Find(Of HT.HT_clsTimeVert)(sc, "List").EmpNew()("WorkDate") = Day1
+        Dim grid = Session.Find(Of GridView)(sc, "dgvEmp")
+        grid.SetRowCellValue(0, "EmpID", "HTT1") : grid.SetRowCellValue(0, "ShiftID", "HTT8")
+        Session.Press(sc, "btnSave")
+        Assert.Equal("HTB|HTT1:HTT8:1.00:0.00", CStr(Scalar("SELECT CONCAT(h.MenuID, '|', GROUP_CONCAT(d.EmpRowID, ':', d.ShiftID, ':', d.WorkHour1, ':', d.WorkHourT1)) FROM HT_tblTime h JOIN HT_tblTimeDetail d ON d.MRowID = h.MRowID")))
+        Assert.True(Listed("HTB", "Công bù"))
+    End Sub
+
+    ' HTW's plan and HTO's overtime read from their Excel sheets (z<OutputName>_HT_tmpShiftVert, _HT_tmpTimeOver) through the tools' Excel button:
+    ' the plan keeps the days of its dates and the staff on the list, and each saves what it read.
+    <Fact>
+    Public Sub ShiftPlanAndOvertimeExcel_ReadTheSheetIntoTheirLines()
+        Rows()
+        Dim z = "`z" & JS_OutputName & "_HT_tmp", today = JS_CurrentDate.Date, d = Function(n As Integer) "'" & today.AddDays(n).ToString("yyyy-MM-dd") & "'"
+        Exec("CREATE OR REPLACE TABLE " & z & "ShiftVert` AS SELECT 'HTT1' AS EmpID, " & d(0) & " AS WorkDate, 'HTT8' AS ShiftID, 'TG' AS TimeID UNION ALL " &
+             "SELECT 'HTT1', " & d(1) & ", 'HTTP', 'TG' UNION ALL SELECT 'HTT1', " & d(5) & ", 'HTT8', 'TG' UNION ALL SELECT 'HTTX', " & d(0) & ", 'HTT8', 'TG'")
+        Dim sc = Session.Open("HTW")
+        Session.Press(sc, "btnAdd")
+        Session.Enter(sc, "slkDepartID", "HTTD") : Session.Enter(sc, "txtMemo1", "Lịch Excel")
+        Session.Enter(sc, "cldDate1", today) : Session.Enter(sc, "cldDate2", today.AddDays(1))
+        Using Session.Answer(DialogResult.OK)
+            Click(sc, "btnExcelV")
+        End Using
+        Session.Press(sc, "btnSave")
+        Assert.Equal("HTT1:" & today.Day & ":HTT8,HTT1:" & today.AddDays(1).Day & ":HTTP", CStr(Scalar("SELECT GROUP_CONCAT(d.EmpRowID, ':', DAY(d.WorkDate), ':', d.ShiftID ORDER BY d.WorkDate) " &
+            "FROM HT_tblShiftVert h JOIN HT_tblShiftVertDetail d ON d.MRowID = h.MRowID WHERE h.Memo1 = 'Lịch Excel'")))
+
+        Exec("CREATE OR REPLACE TABLE " & z & "TimeOver` AS SELECT 'HTT2' AS EmpID, 'HTT8' AS ShiftID, '2RM' AS OverID, " & d(0) & " AS WorkDate, " & d(0) & " + INTERVAL 17 HOUR AS Date1, " &
+             d(0) & " + INTERVAL 20 HOUR AS Date2, 3 AS OverHour, 'Từ Excel' AS Remark")
+        sc = Session.Open("HTO")
+        Session.Press(sc, "btnAdd")
+        Session.Enter(sc, "slkDepartID", "HTTD") : Session.Enter(sc, "txtMemo1", "Tăng ca Excel")
+        Using Session.Answer(DialogResult.OK)
+            Click(sc, "btnExcel")
+        End Using
+        Session.Press(sc, "btnSave")
+        Exec("DROP TABLE " & z & "ShiftVert`") : Exec("DROP TABLE " & z & "TimeOver`")
+        Assert.Equal("HTT2:3.00:Từ Excel", CStr(Scalar("SELECT GROUP_CONCAT(d.EmpRowID, ':', d.OverHour, ':', d.Remark) FROM HT_tblTimeOver h JOIN HT_tblTimeOverDetail d ON d.MRowID = h.MRowID WHERE h.Memo1 = 'Tăng ca Excel'")))
     End Sub
 End Class

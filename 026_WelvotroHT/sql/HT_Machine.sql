@@ -180,12 +180,17 @@ BEGIN
 END //
 
 -- ---------------------------------------------------------------- in/out pairs
+-- HT36's days worked: in (ScanTime1) and out (ScanTime4) from the pair or the day's first and last scan, the first and last scan between them
+-- (ScanTime2, ScanTime3), today's midnight where there is none (the screen hides it); iWeek 1 Sunday .. 7 Saturday.
 CREATE PROCEDURE HT_spMachineTime2_Find(IN UserID VARCHAR(20), IN MenuID VARCHAR(10), IN `Where` TEXT)
 BEGIN
-    SET @HT_sql = CONCAT('SELECT Q.* FROM (SELECT IFNULL(p.iRowID, 0) AS iRowID, w.EmpRowID, e.EmpID, e.EmpName, w.WorkDate, w.ShiftID, ',
-                         'IFNULL(p.ScanTime1, w.TimeIn) AS ScanTime1, IFNULL(p.ScanTime2, w.TimeOut) AS ScanTime2, w.ScanCount, w.WorkHour, w.WorkHourT, ',
-                         'w.WorkHourN, w.LateMin, w.EarlyMin FROM HT_tblMachineWork w JOIN HR_tblEmpList e ON e.EmpRowID = w.EmpRowID ',
-                         'LEFT JOIN HT_tblMachineTime2 p ON p.EmpID = e.EmpID AND p.WorkDate = w.WorkDate) Q ', HT_fnWhere(`Where`), ' ORDER BY Q.EmpID, Q.WorkDate');
+    SET @HT_sql = CONCAT('SELECT Q.* FROM (SELECT R.*, IFNULL((SELECT MIN(m.ScanTime) FROM HT_tblMachineTime1 m WHERE m.EmpID = R.EmpID AND m.WorkDate = R.WorkDate ',
+                         'AND m.ScanTime > R.ScanTime1 AND m.ScanTime < R.ScanTime4), CURRENT_DATE) AS ScanTime2, IFNULL((SELECT MAX(m.ScanTime) FROM HT_tblMachineTime1 m ',
+                         'WHERE m.EmpID = R.EmpID AND m.WorkDate = R.WorkDate AND m.ScanTime > R.ScanTime1 AND m.ScanTime < R.ScanTime4), CURRENT_DATE) AS ScanTime3 FROM ',
+                         '(SELECT IFNULL(p.iRowID, 0) AS iRowID, w.EmpRowID, e.EmpID, e.EmpName, w.WorkDate, DAYOFWEEK(w.WorkDate) AS iWeek, w.ShiftID, ',
+                         'IFNULL(p.ScanTime1, IFNULL(w.TimeIn, CURRENT_DATE)) AS ScanTime1, IFNULL(p.ScanTime2, IFNULL(w.TimeOut, CURRENT_DATE)) AS ScanTime4, w.ScanCount, ',
+                         'w.WorkHour, w.WorkHourT, w.WorkHourN, w.LateMin, w.EarlyMin FROM HT_tblMachineWork w JOIN HR_tblEmpList e ON e.EmpRowID = w.EmpRowID ',
+                         'LEFT JOIN HT_tblMachineTime2 p ON p.EmpID = e.EmpID AND p.WorkDate = w.WorkDate) R) Q ', HT_fnWhere(`Where`), ' ORDER BY Q.EmpID, Q.WorkDate');
     PREPARE HT_stmt FROM @HT_sql;
     EXECUTE HT_stmt;
     DEALLOCATE PREPARE HT_stmt;
