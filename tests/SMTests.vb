@@ -485,4 +485,72 @@ Public Class SMTests
         Assert.Equal({Staff & " 3 300"}, Enumerable.Range(0, rows.RowCount).Select(Function(i) rows.GetRowCellValue(i, "StaffID") & " " &
             CDec(rows.GetRowCellValue(i, "QtyUM1")).ToString("0.##") & " " & CDec(rows.GetRowCellValue(i, "BaseAmt")).ToString("0.##")).ToArray())
     End Sub
+
+    ' An order T7SX-1 of 10 of the item, planned by MM's plan T7MP-1; its production orders T7MO-1 (stage T7G1: 10 of a part, all received,
+    ' and 3 of scrap) and T7MO-2 (stage T7G2: 8 of the item, 4 received).
+    Private Shared Sub OrderInProduction()
+        Clear()
+        For Each t In {"MM_tblProductF WHERE RowID LIKE 'T7MF%'", "MM_tblOrderF WHERE RowID LIKE 'T7MOF%'", "MM_tblOrder WHERE MRowID LIKE 'T7MO%'",
+                       "MM_tblMasterR WHERE RowID = 'T7MPR'", "MM_tblMaster WHERE MRowID = 'T7MP'", "SM_tblOrderItem WHERE RowID = 'T7SXL'",
+                       "SM_tblOrder WHERE MRowID = 'T7SX'", "AP_tblAuditLog WHERE MRowID = 'T7SX'"}
+            Exec("DELETE FROM " & t)
+        Next
+        Exec("INSERT IGNORE INTO CL_tblPMStage (StageID, StageName1) VALUES ('T7G1', 'Cắt thử'), ('T7G2', 'May thử')")
+        Exec("INSERT INTO SM_tblOrder (MRowID, OrderID, OrderDate, ObjectID, BranchID) VALUES ('T7SX', 'T7SX-1', CURRENT_DATE, '" & Customer & "', '" & JS_BranchID & "')")
+        Exec("INSERT INTO SM_tblOrderItem (RowID, MRowID, ItemID, UMID, QtyUM, QtyUM1, UnitUM) VALUES ('T7SXL', 'T7SX', '" & Item & "', 'CAI', 10, 10, 100)")
+        Exec("INSERT INTO MM_tblMaster (MRowID, MasterID, MasterDate) VALUES ('T7MP', 'T7MP-1', CURRENT_DATE)")
+        Exec("INSERT INTO MM_tblMasterR (RowID, MRowID, SOMRowID, SODRowID, ItemID, QtyUM1) VALUES ('T7MPR', 'T7MP', 'T7SX', 'T7SXL', '" & Item & "', 10)")
+        Exec("INSERT INTO MM_tblOrder (MRowID, OrderID, OrderDate, StageID) VALUES ('T7MO1', 'T7MO-1', CURRENT_DATE, 'T7G1'), ('T7MO2', 'T7MO-2', CURRENT_DATE, 'T7G2')")
+        Exec("INSERT INTO MM_tblOrderF (RowID, MRowID, SOMRowID, MPMRowID, SODRowID, FItemID, QtyUM1, IsScrap) VALUES ('T7MOF1', 'T7MO1', 'T7SX', 'T7MP', 'T7SXL', 'T7SB', 10, 0), " &
+             "('T7MOF3', 'T7MO1', 'T7SX', 'T7MP', 'T7SXL', 'T7SB', 3, 1), ('T7MOF2', 'T7MO2', 'T7SX', 'T7MP', 'T7SXL', '" & Item & "', 8, 0)")
+        Exec("INSERT INTO MM_tblProductF (RowID, MRowID, MOMRowID, FItemID, QtyUM1) VALUES ('T7MF1', 'T7MF', 'T7MO1', 'T7SB', 10), ('T7MF2', 'T7MF', 'T7MO2', '" & Item & "', 4)")
+    End Sub
+
+    Private Shared Function Grid(screen As Form, name As String, ParamArray fields As String()) As String()
+        Dim view = Session.Find(Of GridView)(screen, name)
+        Return Enumerable.Range(0, view.RowCount).Select(Function(i) String.Join(" ", fields.Select(Function(f)
+                   Dim v = view.GetRowCellValue(i, f)
+                   Return If(TypeOf v Is Decimal, CDec(v).ToString("0.##"), CStr(v))
+               End Function))).ToArray()
+    End Function
+
+    Private Shared Function Report(code As String) As Form
+        Dim screen = Session.Open(code)
+        Session.Find(Of Welvotro.AP.AP_ucPrintListed)(screen, "AP_SOListed1").Text = "T7SX-1"
+        Session.Press(screen, "btnGrid")
+        Return screen
+    End Function
+
+    ' SM62 shows the order's line with the plan, what went into production and what came back of its own item, and its production orders.
+    <Fact>
+    Public Sub Report62_ShowsTheOrderLinesPlanProductionAndReceipts()
+        OrderInProduction()
+        Dim screen = Report("SM62")
+        Assert.Equal({"T7SX-1 10 10 8 4 80 40"}, Grid(screen, "dgbSO", "OrderID", "QtyUM1", "QtyMP", "QtyMO", "QtyMF", "ProgPer", "ProgPer2"))
+        Assert.Equal({"T7SX-1 T7MP-1 10 8 4"}, Grid(screen, "dgbMP", "OrderID", "MPID", "QtyUM1", "QtyMO", "QtyMF"))
+        Assert.Equal({"T7SX-1 T7MO-1 T7G1 10 10 100", "T7SX-1 T7MO-2 T7G2 8 4 50"}, Grid(screen, "dgbMO", "SOID", "MOID", "StageID", "QtyUM1", "QtyMF", "ProgPer"))
+    End Sub
+
+    ' SM67 gives the order's line a pair of columns a stage, put into production and received; the scrap line is left out.
+    <Fact>
+    Public Sub Report67_ShowsEachStagesProductionAndReceiptsOfTheOrderLine()
+        OrderInProduction()
+        Dim screen = Report("SM67")
+        Assert.Equal({"T7SX-1 10 10 10 8 4"}, Grid(screen, "dgbList", "SOID", "QtyUM1", "DynT7G11", "DynT7G12", "DynT7G21", "DynT7G22"))
+        Assert.Equal({"T7G1 T7MO-1", "T7G2 T7MO-2"}, Grid(screen, "dgbDetail", "StageID", "MOID"))
+    End Sub
+
+    ' SM68 lists the order that the audit log's writer logged a change of, with the change; a closed order only with "all orders".
+    <Fact>
+    Public Sub Report68_ListsTheOrdersLoggedChanges()
+        OrderInProduction()
+        Welvotro.AP.Func.AP_AuditLog("SO", "Edit", "T7SX", "QtyUM1", "10 -> 12", 12D)
+        Dim screen = Report("SM68")
+        Assert.Equal({"T7SX-1"}, Grid(screen, "dgbGrid", "OrderID"))
+        Assert.Equal({"Edit QtyUM1 10 -> 12"}, Rows("SELECT CONCAT(GroupText, ' ', ProperID, ' ', Notes) FROM [z" & JS_OutputName & "_SM_tmp68Logs2] WHERE OrderID = 'T7SX-1'"))
+        Exec("UPDATE SM_tblOrder SET iClosed = 1 WHERE MRowID = 'T7SX'")
+        Dim closed = Function(iSO As Integer) Proc("SM_rpt68Logs", "SessionID", "", "Date1", Today, "Date2", Now.AddMinutes(1), "ObjectID", Customer, "EntrySO", "",
+                                                   "ItemID", "", "iSO", iSO, "iObject", 1, "IsReturn", True, "OutputName", JS_OutputName).Rows.Count
+        Assert.Equal({1, 0}, {closed(1), closed(2)})
+    End Sub
 End Class

@@ -180,3 +180,17 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('STC', 'PerCom', 'PerCom', N'% Hoa hồng', 60, 2, 2, 'N2', 5, 0, 1, 1),
 ('STC', 'BaseAmt', 'BaseAmt', N'Doanh số', 110, 2, 0, 'B', 6, 1, 0, 1),
 ('STC', 'ComAmt', 'ComAmt', N'Hoa hồng', 110, 2, 2, 'B', 7, 1, 1, 1);
+
+-- SM67's list (SM_rpt67Implm, GridID SM671): the order line's columns; the stages' column pairs are added at run time.
+INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly, IsCount, IsFilterRow, IsGroupPanel, IsShowFooter) VALUES
+('SM671', N'Tiến độ triển khai đơn hàng', 1, 0, 1, 0, 1);
+INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex, IsSum, IsAllowEdit, IsVisible, IsFixed) VALUES
+('SM671', 'SOID', 'SOID', N'Số đơn hàng', 100, 4, 0, '', 0, 0, 0, 1, 1),
+('SM671', 'OrderDate', 'OrderDate', N'Ngày', 80, 3, 0, '', 1, 0, 0, 1, 1),
+('SM671', 'ObjectID', 'ObjectID', N'Khách hàng', 80, 4, 0, '', 2, 0, 0, 1, 0),
+('SM671', 'ObjectName1', 'ObjectName1', N'Tên khách hàng', 160, 4, 0, '', 3, 0, 0, 1, 0),
+('SM671', 'RItemID', 'RItemID', N'Sản phẩm', 100, 4, 0, '', 4, 0, 0, 1, 0),
+('SM671', 'RItemName1', 'RItemName1', N'Tên sản phẩm', 160, 4, 0, '', 5, 0, 0, 1, 0),
+('SM671', 'UMID', 'UMID', N'Đvt', 50, 4, 0, '', 6, 0, 0, 1, 0),
+('SM671', 'QtyUM1', 'QtyUM1', N'Số lượng', 90, 2, 0, 'Q', 7, 1, 0, 1, 0),
+('SM671', 'DevDate', 'DevDate', N'Ngày giao', 80, 3, 0, '', 8, 0, 0, 1, 0);
