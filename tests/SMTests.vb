@@ -492,7 +492,7 @@ Public Class SMTests
         Clear()
         For Each t In {"MM_tblProductF WHERE RowID LIKE 'T7MF%'", "MM_tblOrderF WHERE RowID LIKE 'T7MOF%'", "MM_tblOrder WHERE MRowID LIKE 'T7MO%'",
                        "MM_tblMasterR WHERE RowID = 'T7MPR'", "MM_tblMaster WHERE MRowID = 'T7MP'", "SM_tblOrderItem WHERE RowID = 'T7SXL'",
-                       "SM_tblOrder WHERE MRowID = 'T7SX'", "AP_tblAuditLog WHERE MRowID = 'T7SX'"}
+                       "SM_tblOrder WHERE MRowID = 'T7SX'", "AP_tblAuditLog WHERE MRowID = 'T7SX'", "AP_tblApprovedLog WHERE MRowID = 'T7SX'"}
             Exec("DELETE FROM " & t)
         Next
         Exec("INSERT IGNORE INTO CL_tblPMStage (StageID, StageName1) VALUES ('T7G1', 'Cắt thử'), ('T7G2', 'May thử')")
@@ -540,14 +540,16 @@ Public Class SMTests
         Assert.Equal({"T7G1 T7MO-1", "T7G2 T7MO-2"}, Grid(screen, "dgbDetail", "StageID", "MOID"))
     End Sub
 
-    ' SM68 lists the order that the audit log's writer logged a change of, with the change; a closed order only with "all orders".
+    ' SM68 lists the order that was approved, as the entry bar logs it, and changed, as the audit log's writer logs it, with both lines;
+    ' a closed order only with "all orders".
     <Fact>
-    Public Sub Report68_ListsTheOrdersLoggedChanges()
+    Public Sub Report68_ListsTheOrdersApprovalsAndLoggedChanges()
         OrderInProduction()
+        Proc("AP_spApprovedLog_Save", "TransID", "SO", "MRowID", "T7SX", "BranchID", JS_BranchID, "iAppSave", 1, "TaskText", "T7 duyệt", "AssignTo", "", "CreatorID", JS_LoginID)
         Welvotro.AP.Func.AP_AuditLog("SO", "Edit", "T7SX", "QtyUM1", "10 -> 12", 12D)
         Dim screen = Report("SM68")
         Assert.Equal({"T7SX-1"}, Grid(screen, "dgbGrid", "OrderID"))
-        Assert.Equal({"Edit QtyUM1 10 -> 12"}, Rows("SELECT CONCAT(GroupText, ' ', ProperID, ' ', Notes) FROM [z" & JS_OutputName & "_SM_tmp68Logs2] WHERE OrderID = 'T7SX-1'"))
+        Assert.Equal({"Approved iApp T7 duyệt", "Edit QtyUM1 10 -> 12"}, Rows("SELECT CONCAT(GroupText, ' ', ProperID, ' ', Notes) FROM [z" & JS_OutputName & "_SM_tmp68Logs2] WHERE OrderID = 'T7SX-1' ORDER BY GroupText"))
         Exec("UPDATE SM_tblOrder SET iClosed = 1 WHERE MRowID = 'T7SX'")
         Dim closed = Function(iSO As Integer) Proc("SM_rpt68Logs", "SessionID", "", "Date1", Today, "Date2", Now.AddMinutes(1), "ObjectID", Customer, "EntrySO", "",
                                                    "ItemID", "", "iSO", iSO, "iObject", 1, "IsReturn", True, "OutputName", JS_OutputName).Rows.Count

@@ -2,7 +2,8 @@
 -- SODRowID), the production orders' product lines (MM_tblOrderF by SODRowID, scrap left out; the order's StageID is the stage) and the
 -- products received from those orders (MM_tblProductF by MOMRowID and item, colour, size). SM62 SM_rpt62Implm: each order line, its plans
 -- and its production orders; SM67 SM_rpt67Implm: each order line with what went into production and was received, a column pair a stage.
--- SM68 SM_rpt68Logs: the orders with lines in the audit and action logs (AP_tblAuditLog, YY_tblAction) under SO and the order's MRowID.
+-- SM68 SM_rpt68Logs: the orders with lines in the approval log (AP_tblApprovedLog, written by the entry bar's approval steps) or in the
+-- audit and action logs (AP_tblAuditLog, YY_tblAction) under SO and the order's MRowID.
 
 DELIMITER //
 
@@ -118,7 +119,9 @@ BEGIN
     SELECT g.MRowID, g.UserID, g.ActionID, g.EntryID, g.EntryValue, g.Notes, g.CreatedDate
       FROM (SELECT a.MRowID, a.UserID, a.ActionID, a.EntryID, a.EntryValue, a.Notes, a.CreatedDate FROM AP_tblAuditLog a WHERE a.MenuID = 'SO'
             UNION ALL
-            SELECT y.MRowID, y.LoginID, y.`Action`, y.EntryID, 0, y.Notes, y.CreatedDate FROM YY_tblAction y WHERE y.MenuID = 'SO') g
+            SELECT y.MRowID, y.LoginID, y.`Action`, y.EntryID, 0, y.Notes, y.CreatedDate FROM YY_tblAction y WHERE y.MenuID = 'SO'
+            UNION ALL
+            SELECT p.MRowID, p.CreatorID, 'Approved', 'iApp', p.iApp, p.TaskText, p.CreatedDate FROM AP_tblApprovedLog p WHERE p.TransID = 'SO') g
       JOIN SM_tblOrder r ON r.MRowID = g.MRowID LEFT JOIN CL_tblObjectList o ON o.ObjectID = r.ObjectID
      WHERE g.CreatedDate BETWEEN Date1 AND Date2 AND (IFNULL(iSO, 1) <> 2 OR r.iClosed = 0)
        AND (IFNULL(iObject, 1) NOT IN (2, 3) OR IFNULL(o.IsOversea, 0) = (iObject = 3))
