@@ -555,4 +555,15 @@ Public Class SMTests
                                                    "ItemID", "", "iSO", iSO, "iObject", 1, "IsReturn", True, "OutputName", JS_OutputName).Rows.Count
         Assert.Equal({1, 0}, {closed(1), closed(2)})
     End Sub
+
+    ' A stage picked on SM67 keeps that stage's production orders and columns alone; the order line stays with them.
+    <Fact>
+    Public Sub Report67_TheStagePickedKeepsItsColumnsAlone()
+        OrderInProduction()
+        Dim list = Proc("SM_rpt67Implm", "SessionID", "", "Date1", Today, "Date2", Today, "SOID", "T7SX-1", "CreatorID", "", "ObjectID", "", "RItemID", "",
+                        "ItemID", "", "StageID", "T7G2", "iSO", 3, "iObject", 1, "IsBranch", False, "IsReturn", True, "IsAdmin", True, "LoginID", JS_LoginID,
+                        "MenuID", "SM67", "OutputName", JS_OutputName)
+        Assert.Equal({"DynT7G21", "DynT7G22"}, list.Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName).Where(Function(n) n.StartsWith("Dyn")).ToArray())
+        Assert.Equal({"8 4"}, list.Rows.Cast(Of DataRow).Select(Function(r) CDec(r("DynT7G21")).ToString("0.##") & " " & CDec(r("DynT7G22")).ToString("0.##")).ToArray())
+    End Sub
 End Class
