@@ -213,6 +213,63 @@ Public Class DMTests
         grid = Session.Find(Of GridView)(screen, "dgvList")
         row = Enumerable.Range(0, grid.RowCount).Single(Function(i) CStr(grid.GetRowCellValue(i, "ObjectID")) = "T7O")
         Assert.Equal({3000000D, 1000000D}, {CDec(grid.GetRowCellValue(row, "DebtLimitAR")), CDec(grid.GetRowCellValue(row, "DebtLimitRM"))})
+        Session.Press(screen, "btnPrint")
+        Dim report = screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single()
+        Assert.Equal("FRDML01", Session.Find(Of Control)(report, "lblMRowID").Text)
+        Assert.Equal({"3000000.0000 1000000.0000"}, Rows("SELECT CONCAT(DebtLimitAR, ' ', DebtLimitRM) FROM `z" & JS_OutputName & "_DM_prtObjectLimit` WHERE ObjectID = 'T7O'"))
+        report.Close()
+        screen.Close()
+    End Sub
+
+    ' DM31 with 331T7 typed in its account box keeps to that account: the line on 3417 of the same voucher stays out.
+    <Fact>
+    Public Sub AgedPayablesKeepToTheTypedAccount()
+        Clear()
+        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('331T7', 'Phải trả thử', 3), ('3417', 'Vay thử', 3)")
+        Exec("INSERT INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, TransID, BranchID) VALUES ('T7X', 'T7X', CURDATE(), 'PI', '" & JS_BranchID & "')")
+        Exec("INSERT INTO GA_tblEntryDetail (RowID, MRowID, AccountID, Debit, Credit, OrglID, DebtObjID, iRow) VALUES " &
+             "('T7X1', 'T7X', '331T7', 0, 100, 'VND', 'T7O', 1), ('T7X2', 'T7X', '3417', 0, 200, 'VND', 'T7O', 2)")
+        JS_dtAcct = Nothing
+        Dim screen = Session.Open("DM31")
+        Session.Find(Of Control)(Session.Find(Of Control)(screen, "AP_AcctListed1"), "txtID").Controls.OfType(Of TextBox).Single().Text = "331T7"
+        Session.Press(screen, "btnGrid")
+        Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
+        Assert.Equal({"331T7 100.0000"}, Enumerable.Range(0, grid.RowCount).Select(Function(i) grid.GetRowCellValue(i, "AccountID") & " " & grid.GetRowCellValue(i, "BaseBal").ToString()).ToArray())
+        screen.Close()
+    End Sub
+
+    ' DM12's second option lists each document once in dgbGrid2: the 500,000 paid in the period and the 2,000,000 left.
+    <Fact>
+    Public Sub DocumentLedgerListsEachDocumentOnItsSecondGrid()
+        Clear()
+        Document(40)
+        Dim screen = Session.Open("DM12")
+        Session.Find(Of AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date1 = Today.AddDays(-10)
+        Session.Find(Of AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date2 = Today
+        Session.Find(Of AP_ucPrintListed)(screen, "AP_AcctListed1").Text = "131T7"
+        Session.Find(Of Object)(screen, "AP_Option21").Value = 2
+        Session.Press(screen, "btnGrid")
+        Dim grid = Session.Find(Of GridView)(screen, "dgbGrid2")
+        Assert.Equal({"T7U 0.0000 500000.0000 2000000.0000"}, Enumerable.Range(0, grid.RowCount).Select(Function(i) String.Join(" ",
+            {"RefID", "Debit", "Credit", "BaseBal"}.Select(Function(c) grid.GetRowCellValue(i, c).ToString()))).ToArray())
+        screen.Close()
+    End Sub
+
+    ' DM74 prints the comparison by document on its own template, from every debt account.
+    <Fact>
+    Public Sub ComparisonPrintsOnItsTemplate()
+        Clear()
+        Document(40)
+        Dim screen = Session.Open("DM74")
+        Session.Find(Of AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date1 = Today.AddDays(-10)
+        Session.Find(Of AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date2 = Today
+        Session.Find(Of AP_ucPrintListed)(screen, "AP_AcctListed1").Text = "131T7"
+        Session.Find(Of Object)(screen, "optBy").Value = 1
+        Session.Press(screen, "btnPrint")
+        Dim report = screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single()
+        Assert.Equal("FRDM74101", Session.Find(Of Control)(report, "lblMRowID").Text)
+        Assert.Equal({"T7U 2500000.0000 2000000.0000"}, Rows("SELECT CONCAT(RefID, ' ', BaseA, ' ', BaseC) FROM `z" & JS_OutputName & "_DM_tmpDMComparedRef1`"))
+        report.Close()
         screen.Close()
     End Sub
 

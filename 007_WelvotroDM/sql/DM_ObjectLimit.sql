@@ -10,10 +10,14 @@ CREATE TABLE DM_tblObjectLimit (
 DELIMITER //
 
 -- The objects that Where (alias R: an object with its limits) selects, with what each owes on its documents' receivable accounts
--- (BaseBalAR, accounts 1..2) and is owed on payable ones (BaseBalAP, 3..), and what is left of each limit (0 with no limit).
+-- (BaseBalAR, accounts 1..2) and is owed on payable ones (BaseBalAP, 3..), and what is left of each limit (0 with no limit); kept as
+-- z<OutputName>_DM_prtObjectLimit, which DML's print reads.
 CREATE PROCEDURE DM_spObjectLimit_Find(IN `Where` TEXT, IN OutputName VARCHAR(100))
 BEGIN
-    SET @DM_sql = CONCAT('SELECT R.*, IF(R.DebtLimitAR = 0, 0, R.DebtLimitAR - R.BaseBalAR) AS DebtLimitRM, ',
+    SET @DM_tbl = CONCAT('`z', REPLACE(CONCAT(IFNULL(OutputName, ''), '_DM_prtObjectLimit'), '`', '``'), '`');
+    SET @DM_sql = CONCAT('DROP TABLE IF EXISTS ', @DM_tbl);
+    PREPARE DM_stmt FROM @DM_sql; EXECUTE DM_stmt; DEALLOCATE PREPARE DM_stmt;
+    SET @DM_sql = CONCAT('CREATE TABLE ', @DM_tbl, ' AS SELECT R.*, IF(R.DebtLimitAR = 0, 0, R.DebtLimitAR - R.BaseBalAR) AS DebtLimitRM, ',
         'IF(R.DebtLimitAP = 0, 0, R.DebtLimitAP - R.BaseBalAP) AS DebtLimitPM FROM (SELECT o.ObjectID, o.ObjectName1, o.ObjGrpID, o.IsCustomer, o.IsVendor, ',
         'IFNULL(l.PaymentID, o.PaymentID) AS PaymentID, IFNULL(l.DebtLimitAR, 0) AS DebtLimitAR, IFNULL(l.DebtLimitAP, 0) AS DebtLimitAP, ',
         'IFNULL(b.BaseBalAR, 0) AS BaseBalAR, IFNULL(b.BaseBalAP, 0) AS BaseBalAP ',
@@ -21,10 +25,10 @@ BEGIN
         'LEFT JOIN (SELECT t.DebtObjID, SUM(IF(LEFT(t.DebtAcctID, 1) <= ''2'', d.Debit - d.Credit, 0)) AS BaseBalAR, ',
         'SUM(IF(LEFT(t.DebtAcctID, 1) <= ''2'', 0, d.Credit - d.Debit)) AS BaseBalAP FROM DM_tblDebtList t ',
         'JOIN GA_tblEntryDetail d ON d.DebtID = t.DebtID AND d.SessionID = '''' AND d.MRowID <> '''' GROUP BY t.DebtObjID) b ON b.DebtObjID = o.ObjectID) R ',
-        IFNULL(`Where`, ''), ' ORDER BY R.ObjectID');
-    PREPARE DM_stmt FROM @DM_sql;
-    EXECUTE DM_stmt;
-    DEALLOCATE PREPARE DM_stmt;
+        IFNULL(`Where`, ''));
+    PREPARE DM_stmt FROM @DM_sql; EXECUTE DM_stmt; DEALLOCATE PREPARE DM_stmt;
+    SET @DM_sql = CONCAT('SELECT p.* FROM ', @DM_tbl, ' p ORDER BY p.ObjectID');
+    PREPARE DM_stmt FROM @DM_sql; EXECUTE DM_stmt; DEALLOCATE PREPARE DM_stmt;
 END //
 
 CREATE PROCEDURE DM_spObjectLimit_Save(IN ObjectID VARCHAR(50), IN PaymentID VARCHAR(50), IN DebtLimitAR DECIMAL(18,4), IN DebtLimitAP DECIMAL(18,4))

@@ -362,3 +362,26 @@ INSERT INTO FR_tblFastReportSQL (MRowID, DataID, SQLQuery, IsPivot) VALUES
 ('FRDM34301', 'DT1', 'SELECT * FROM [z@OutputName_DM_tmpAPComparedBal1]', 1),
 ('FRDM34401', 'DT1', 'SELECT * FROM [z@OutputName_DM_tmpAPComparedDate1]', 1),
 ('FRDM5201', 'DT1', 'SELECT * FROM [z@OutputName_DM_tmp52Interest]', 1);
+
+-- DM74's print (ReportID DM74.<option>): DM14's templates, on the comparison of every debt account.
+INSERT INTO FR_tblFastReport (MRowID, ReportID, ReportName1, ReportName2, ReportTitle1, ReportTitle2, FolderName, FileName, FileSource, iRow)
+SELECT REPLACE(f.MRowID, 'FRDM14', 'FRDM74'), REPLACE(f.ReportID, 'DM14', 'DM74'), N'Đối chiếu công nợ (tổng hợp)', REPLACE(f.ReportName2, 'DM14', 'DM74'),
+       N'Đối chiếu công nợ (tổng hợp)', REPLACE(f.ReportTitle2, 'DM14', 'DM74'), f.FolderName, REPLACE(f.FileName, 'DM14', 'DM74'),
+       REPLACE(REPLACE(f.FileSource, 'DM14', 'DM74'), N'(phải thu)', N'(tổng hợp)'), f.iRow
+  FROM FR_tblFastReport f WHERE f.ReportID LIKE 'DM14.%';
+INSERT INTO FR_tblFastReportSQL (MRowID, DataID, SQLQuery, IsPivot)
+SELECT REPLACE(s.MRowID, 'FRDM14', 'FRDM74'), s.DataID, REPLACE(s.SQLQuery, '_DM_tmpARCompared', '_DM_tmpDMCompared'), s.IsPivot
+  FROM FR_tblFastReportSQL s WHERE s.MRowID LIKE 'FRDM14_01';
+
+-- DML's print (DM_clsObjectLimit.ListPrint, ReportID DML): the limits last found, from the table that DM_spObjectLimit_Find writes.
+INSERT INTO FR_tblFastReport (MRowID, ReportID, ReportName1, ReportName2, ReportTitle1, ReportTitle2, FolderName, FileName, FileSource, iRow) VALUES
+('FRDML01', 'DML', N'Hạn mức công nợ', 'Debt limits', N'HẠN MỨC CÔNG NỢ', 'DEBT LIMITS', 'DM', 'DM_prtObjectLimit.frx', N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="DM_prtObjectLimit">
+  <Dictionary><TableDataSource Name="DT1" ReferenceName="Data.DT1" Enabled="true"/></Dictionary>
+  <ReportPage Name="Page1">
+    <ReportTitleBand Name="Title1" Width="718.2" Height="28.35"><TextObject Name="t1" Width="718.2" Height="28.35" Text="HẠN MỨC CÔNG NỢ" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/></ReportTitleBand>
+    <ColumnHeaderBand Name="Head1" Top="32.35" Width="718.2" Height="18.9"><TextObject Name="h1" Left="0" Width="80" Height="18.9" Text="Đối tượng" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h2" Left="80" Width="180" Height="18.9" Text="Tên đối tượng" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h3" Left="260" Width="76" Height="18.9" Text="Hạn mức thu" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h4" Left="336" Width="76" Height="18.9" Text="Dư nợ thu" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h5" Left="412" Width="76" Height="18.9" Text="Còn được nợ" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h6" Left="488" Width="76" Height="18.9" Text="Hạn mức trả" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h7" Left="564" Width="76" Height="18.9" Text="Dư nợ trả" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h8" Left="640" Width="78.2" Height="18.9" Text="Còn được trả" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/></ColumnHeaderBand>
+    <DataBand Name="Data1" Top="55.25" Width="718.2" Height="18.9" DataSource="DT1"><TextObject Name="d1" Left="0" Width="80" Height="18.9" Text="[DT1.ObjectID]"/><TextObject Name="d2" Left="80" Width="180" Height="18.9" Text="[DT1.ObjectName1]"/><TextObject Name="d3" Left="260" Width="76" Height="18.9" Text="[DT1.DebtLimitAR]" HorzAlign="Right"/><TextObject Name="d4" Left="336" Width="76" Height="18.9" Text="[DT1.BaseBalAR]" HorzAlign="Right"/><TextObject Name="d5" Left="412" Width="76" Height="18.9" Text="[DT1.DebtLimitRM]" HorzAlign="Right"/><TextObject Name="d6" Left="488" Width="76" Height="18.9" Text="[DT1.DebtLimitAP]" HorzAlign="Right"/><TextObject Name="d7" Left="564" Width="76" Height="18.9" Text="[DT1.BaseBalAP]" HorzAlign="Right"/><TextObject Name="d8" Left="640" Width="78.2" Height="18.9" Text="[DT1.DebtLimitPM]" HorzAlign="Right"/></DataBand>
+  </ReportPage>
+</Report>', 1);
+INSERT INTO FR_tblFastReportSQL (MRowID, DataID, SQLQuery, IsPivot) VALUES ('FRDML01', 'DT1', 'SELECT * FROM [z@OutputName_DM_prtObjectLimit] ORDER BY ObjectID', 1);
