@@ -6,7 +6,7 @@ Imports Welvotro.IM
 ' their adjustment lines, the average cost goes into the lines going out.
 <Collection("Program")>
 Public Class IMTests
-    Private Const Item = "T9MI", S1 = "T9MK1", S2 = "T9MK2", Acct = "T9M152"
+    Private Const Item = "T9IMI", S1 = "T9MK1", S2 = "T9MK2", Acct = "T9M152"
 
     Private Shared Sub Exec(sql As String)
         With JS_SVR

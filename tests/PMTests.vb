@@ -5,7 +5,7 @@
 ' lines that plans and sales orders' materials offer, and the report screens' layouts.
 <Collection("Program")>
 Public Class PMTests
-    Private Const Vendor = "T9MV", Item = "T9MI", Store = "T9MK"
+    Private Const Vendor = "T9MV", Item = "T9PMI", Store = "T9PMK"
 
     Private Shared Sub Exec(sql As String)
         With JS_SVR
