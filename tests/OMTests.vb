@@ -339,6 +339,8 @@ Public Class OMTests
         Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('T8K1', 'Kho thử', 0)")
         Exec("DELETE FROM IM_tblMoveItem WHERE ItemID = '" & Item & "'")
         Exec("DELETE FROM GA_tblEntry WHERE DocumentID = 'T8" & code & "-1'")
+        ' The 25 that the store sent from holds, as the save refuses a line out that would take its stock below zero.
+        Exec("REPLACE INTO IM_tblEntryItem (RowID, MRowID, ItemID, StoreID, QtyUM1, IsInput) VALUES ('T8" & code & "K', 'T8" & code & "K', '" & Item & "', '" & store1 & "', 25, 1)")
         JS_dtAcct = Nothing
         Dim screen = Session.Open(code)
         Session.Press(screen, "btnAdd")
