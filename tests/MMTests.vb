@@ -570,4 +570,51 @@ Public Class MMTests
             Exec("CALL MM_spMaster_Del('" & id & "')")
         Next
     End Sub
+
+    ' A model's output an hour: proposed from its category's standard, staged, saved, and loaded back.
+    <Fact>
+    Public Sub CapModel_SavesAModelsOutputAnHourAndLoadsItBack()
+        Machines()
+        Exec("REPLACE INTO MM_tblCapacityCate (MacCateID, ItemPlanID, PlanHourStd) VALUES ('T38C', 'T38K', 12)")
+        Exec("DELETE FROM MM_tblCapModel WHERE ModelID = 'T38MD'")
+        Dim cap As New Welvotro.MM.MM_clsCapModel With {.SessionID = "T38CAP", .MenuID = "MMM"}
+        cap.ModelLoad()
+        cap.BindModel.Position = cap.BindModel.Find("ModelID", "T38MD")
+        Assert.Equal(2, CInt(cap.ModelPosition()("MacCount")))
+        cap.CapGet()
+        Dim row = cap.DataCap.Rows.Cast(Of DataRow).Single(Function(r) CStr(r("ItemPlanID")) = "T38K")
+        Assert.Equal(12D, CDec(row("Cap1Mac1h")))
+        row("Cap1Mac1h") = 15D
+        Assert.True(cap.TmpSave())
+        Assert.True(cap.CapSave())
+        Dim again As New Welvotro.MM.MM_clsCapModel
+        again.ModelLoad()
+        again.BindModel.Position = again.BindModel.Find("ModelID", "T38MD")
+        again.CapLoad()
+        Assert.Equal({"T38K|15.0000"}, again.DataCap.Rows.Cast(Of DataRow).Select(Function(r) r("ItemPlanID") & "|" & CStr(r("Cap1Mac1h"))).ToArray())
+        Exec("DELETE FROM MM_tblCapacityCate WHERE MacCateID = 'T38C'")
+    End Sub
+
+    ' A plan item's quantity a model a day: staged day by day, saved over the plan's days, and shown again.
+    <Fact>
+    Public Sub MasterPlan_SavesAModelsDaysAndShowsThemAgain()
+        Machines()
+        Exec("DELETE FROM MM_tblMasterPlanDay WHERE MPMRowID = 'T38PP'")
+        Dim gantt As New DataTable
+        For Each c In {"MPMRowID", "SODRowID", "ViewI3ID", "ItemPlanID"}
+            gantt.Columns.Add(c)
+        Next
+        Dim key = gantt.Rows.Add("T38PP", "T38SD", Product & "|ZZZ|ZZZ", "T38K")
+        Dim day2 = JS_Date2Col(Today.AddDays(1))
+        Dim m = New Welvotro.MM.MM_clsMasterPlan With {.SessionID = "T38PLAN", .GanttRow = key, .PlanDate1 = Today, .PlanDate2 = Today.AddDays(1)}
+        m.PlanLoad()
+        m.PlanData.Rows.Cast(Of DataRow).Single(Function(r) CStr(r("ModelID")) = "T38MD")(day2) = 40D
+        Assert.True(m.TmpSave2())
+        Assert.True(m.PlanSave())
+        m.PlanLoad()
+        Dim r2 = m.PlanData.Rows.Cast(Of DataRow).Single(Function(r) CStr(r("ModelID")) = "T38MD")
+        Assert.Equal({0D, 40D}, {CDec(r2(JS_Date2Col(Today))), CDec(r2(day2))})
+        m.Mode1Load()
+        Assert.Equal(40D, CDec(m.ModData.Rows.Cast(Of DataRow).Single(Function(r) CStr(r("ModelID")) = "T38MD")("PlanQty")))
+    End Sub
 End Class

@@ -127,6 +127,10 @@ Public Class MM_clsMasterPlan
             ' A day is skipped without error when JS_Date2Col gives a name that PlanData has no
             ' column for.
             If PlanData.Columns.Contains(dColumn) Then
+                ' Each day's save accepts the table's changes, so the rows are marked again for the next day.
+                For Each dr As DataRow In PlanData.Rows
+                    If dr.RowState = DataRowState.Unchanged Then dr.SetModified()
+                Next
                 If Not TmpSave1(dColumn, lDate) Then
                     bOK = False
                     Exit Do
