@@ -76,7 +76,7 @@ Public Class OMTests
     End Sub
 
     ' The vendor's order T8OO-1 of 100 of the product due today and a receipt T8OF-1 of 40 of it at 90 with no VAT invoice yet, as
-    ' OO and OF save them, with the accounts, payment term and tax an invoice asks for; earlier invoices of the vendor removed.
+    ' OO and OF save them, with the accounts, payment term and tax an invoice asks for; earlier invoices and moves of the vendor removed.
     Private Shared Sub Receipt()
         Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('T8D1', 'Phải trả thử', 3), ('T8V1', 'Thuế thử', 4)")
         Exec("INSERT IGNORE INTO CL_tblPaymentList (PaymentID, PaymentName1) VALUES ('T8PT', 'Thanh toán thử')")
@@ -88,6 +88,7 @@ Public Class OMTests
         Exec("DELETE FROM OM_tblInvoiceItem WHERE RowID = 'T8OF1F'")
         Exec("DELETE FROM MM_tblProductF WHERE MRowID = 'T8OF1' OR MOMRowID = 'T8OO1'")
         Exec("DELETE FROM MM_tblProduct WHERE MRowID = 'T8OF1'")
+        Exec("DELETE v, m FROM MM_tblMove v LEFT JOIN MM_tblMoveM m ON m.MRowID = v.MRowID WHERE v.ObjectID = '" & Vendor & "'")
         Exec("INSERT INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, ObjectID, BranchID, TransID, iData, iApp) VALUES ('T8OF1', 'T8OF-1', CURDATE(), '" & Vendor & "', '" & JS_BranchID & "', 'OF', 1, 3)")
         Exec("INSERT INTO MM_tblProduct (MRowID, PaymentID, DebtAcctID, VatAcctID, IsNoneVat) VALUES ('T8OF1', 'T8PT', 'T8D1', 'T8V1', 1)")
         Exec("INSERT INTO MM_tblOrder (MRowID, OrderID, OrderDate, ObjectID, BranchID, TransID, Memo1, StageID) VALUES ('T8OO1', 'T8OO-1', CURDATE(), '" & Vendor & "', '" & JS_BranchID & "', 'OO', 'Thử', 'T8OS')")
@@ -97,7 +98,7 @@ Public Class OMTests
     End Sub
 
     ' The materials of the order T8OO-1 at the vendor's outsourcing store T8OH: 150 of the fabric sent (OE) yesterday, 10 taken back
-    ' (OI) and 80 used by the receipt T8OF-1 today; the order needs 200 of it.
+    ' (OI), 80 used by the receipt T8OF-1 and 20 moved over to the vendor's order T8OO2 (OM) today; the order needs 200 of it.
     Private Shared Sub Held()
         Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1, UMID, UMID1, Factor, Factor1, iItem, StoreID) VALUES ('T8OM', 'Vải thử', 'MET', 'MET', 1, 1, 2, 'T8OK')")
         Exec("INSERT INTO CL_tblStoreList (StoreID, StoreName1, iStore) VALUES ('T8OH', 'Kho gia công thử', 1), ('T8OG', 'Kho nhà gia công thử', 2) ON DUPLICATE KEY UPDATE iStore = VALUES(iStore)")
@@ -108,6 +109,8 @@ Public Class OMTests
         Exec("INSERT INTO IM_tblMoveItem (RowID, MRowID, MOMRowID, ItemID, QtyUM1, StoreID1, StoreID2) VALUES ('T8OE9M', 'T8OE9', 'T8OO1', 'T8OM', 150, 'T8OK', 'T8OH'), ('T8OI9M', 'T8OI9', 'T8OO1', 'T8OM', 10, 'T8OH', 'T8OK')")
         Exec("INSERT INTO MM_tblProductM (RowID, MRowID, MOMRowID, MItemID, QtyUM1, StoreID) VALUES ('T8OF1M', 'T8OF1', 'T8OO1', 'T8OM', 80, 'T8OH')")
         Exec("INSERT INTO MM_tblOrderM (RowID, MRowID, MItemID, QtyUM1) VALUES ('T8OO1M', 'T8OO1', 'T8OM', 200)")
+        Exec("INSERT INTO MM_tblMove (MRowID, DocumentID, DocumentDate, ObjectID, BranchID, TransID) VALUES ('T8OM9', 'T8OM-9', CURDATE(), '" & Vendor & "', '" & JS_BranchID & "', 'OM')")
+        Exec("INSERT INTO MM_tblMoveM (RowID, MRowID, MOMRowID1, MOMRowID2, MItemID, QtyUM1, StoreID) VALUES ('T8OM9M', 'T8OM9', 'T8OO1', 'T8OO2', 'T8OM', 20, 'T8OH')")
     End Sub
 
     Private Shared Sub Save(screen As Form)
@@ -237,7 +240,7 @@ Public Class OMTests
     End Sub
 
     ' Each report run as a grid on today's documents: the receipt against the order, what is left to deliver, the order's cost, the
-    ' lines for the pivot and the vendor's progress.
+    ' lines for the pivot and the vendor's progress; its pivot writes the same rows into its workbook.
     <Theory>
     <InlineData("OM43", "dgbGrid", "DocumentID", "T8OF-1", "QtyUM1", "40")>
     <InlineData("OM45", "dgbGrid", "MOID", "T8OO-1", "QtyBal", "60")>
@@ -258,10 +261,18 @@ Public Class OMTests
         Dim rows = Session.Find(Of GridView)(screen, grid)
         Dim row = Enumerable.Range(0, rows.RowCount).Single(Function(i) CStr(rows.GetRowCellValue(i, key)) = value)
         Assert.Equal(expected, CDec(rows.GetRowCellValue(row, field)).ToString("0.##"))
+        Dim pivot = IO.Path.Combine(IO.Path.GetTempPath(), screen.Name & ".xlsx")
+        IO.File.Delete(pivot)
+        Session.Press(screen, "btnPivot")
+        Dim zip As Object = Reflection.Assembly.Load("System.IO.Compression.FileSystem, Version=4.0.0.0, Culture=neutral, PublicKeyToken=b77a5c561934e089").GetType("System.IO.Compression.ZipFile").GetMethod("OpenRead").Invoke(Nothing, {pivot})
+        Using sheet As New IO.StreamReader(CType(zip.GetEntry("xl/worksheets/sheet1.xml").Open(), IO.Stream))
+            Assert.Contains(">" & value & "<", sheet.ReadToEnd())
+        End Using
+        zip.Dispose()
     End Sub
 
-    ' OM44 by order: what the order still needs sent (200 needed, 150 sent, 10 taken back) and what its vendor holds of it (60 after 80
-    ' used), from any kind of store.
+    ' OM44 by order: what the order still needs sent (200 needed, 150 sent, 10 taken back, 20 moved to another order) and what its
+    ' vendor holds of it (40 after 80 used and 20 moved), from any kind of store; its print offers the by-order template.
     <Fact>
     Public Sub CompareM_ByOrderGivesWhatIsLeftToSendAndWhatTheVendorHolds()
         Clear()
@@ -273,7 +284,10 @@ Public Class OMTests
         Session.Enter(Session.Find(Of Control)(screen, "AP_OOListed1"), "txtID", "T8OO-1")
         Session.Press(screen, "btnGrid")
         Dim rows = Session.Find(Of GridView)(screen, "dgbGrid")
-        Assert.Equal("T8OO-1 T8OM 60 60", String.Join(" ", {"MOID", "MItemID", "QtyLeft", "QtyEnd"}.Select(Function(f) CStr(If(TypeOf rows.GetRowCellValue(0, f) Is Decimal, CDec(rows.GetRowCellValue(0, f)).ToString("0.##"), rows.GetRowCellValue(0, f))))))
+        Assert.Equal("T8OO-1 T8OM -20 80 40", String.Join(" ", {"MOID", "MItemID", "QtyOM", "QtyLeft", "QtyEnd"}.Select(Function(f) CStr(If(TypeOf rows.GetRowCellValue(0, f) Is Decimal, CDec(rows.GetRowCellValue(0, f)).ToString("0.##"), rows.GetRowCellValue(0, f))))))
+        Session.Press(screen, "btnPrint")
+        Dim preview = screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Last()
+        Assert.Equal("FROM44201", CStr(Session.Find(Of GridView)(preview, "dgvList").GetRowCellValue(0, "MRowID")))
     End Sub
 
     ' What a vendor holds: a return (OT) gives back the materials of its product; a store is counted under its own kind only (1 the
@@ -339,6 +353,8 @@ Public Class OMTests
         Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('T8K1', 'Kho thử', 0)")
         Exec("DELETE FROM IM_tblMoveItem WHERE ItemID = '" & Item & "'")
         Exec("DELETE FROM GA_tblEntry WHERE DocumentID = 'T8" & code & "-1'")
+        ' The stock the line leaves from, as the save checks it.
+        Exec("REPLACE INTO IM_tblEntryItem (RowID, MRowID, ItemID, StoreID, QtyUM1, IsInput) VALUES ('T8OS0', 'T8OS0', '" & Item & "', '" & store1 & "', 100, 1)")
         JS_dtAcct = Nothing
         Dim screen = Session.Open(code)
         Session.Press(screen, "btnAdd")

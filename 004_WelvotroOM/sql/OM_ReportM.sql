@@ -1,11 +1,13 @@
 -- Outsourcing materials held by the vendors: OM41 OM_rptMaterialTrial (balance over a period), OM42 OM_rptMaterialEnd (balance at a
 -- date) and OM44 OM_rptCompareM (reconciliation by vendor or by order), from what OE sends to the vendor's store (IM_tblMoveItem's
--- StoreID2), OI takes back from it (StoreID1), OF's receipts use of it (MM_tblProductM) and OT's returns give back with the product.
+-- StoreID2), OI takes back from it (StoreID1), OF's receipts use of it (MM_tblProductM) and OT's returns give back with the product;
+-- OM's moves between orders (MM_tblMoveM) take it off the order moved from (MOMRowID1) onto the order moved to (MOMRowID2).
 -- Each fills z<OutputName>_<table>1 (print) and 2 (pivot) through OM_spReport_Output and returns its rows for the grid when IsReturn.
 
 DELIMITER //
 
--- OM_tmpMat: each material line dated up to Date2, signed as the vendor's holding changes (OE +, OI -, OF -, OT +), of the branches
+-- OM_tmpMat: each material line dated up to Date2, signed as the vendor's holding changes (OE +, OI -, OF -, OT +; OM - on the order
+-- moved from, + on the order moved to, so a move nets to nothing for the vendor and its store), of the branches
 -- picked under SessionID (ADB; none takes all). ObjectID, StoreID, MItemID: '' or '%' all, '<Listed>' the codes picked under
 -- SessionID (CLO, CLS, CLIM), else that code or pattern; MOID: '' all, else the order's number or key; iStore 1 or 2 the stores of
 -- that kind (CL_tblStoreList.iStore), else both kinds, 0 any store.
@@ -27,7 +29,12 @@ BEGIN
             SELECT e.TransID, e.DocumentDate, e.BranchID, e.ObjectID, p.MOMRowID, p.StoreID, p.MItemID, p.MColorID, p.MSizeID,
                    IF(e.TransID = 'OT', 1, -1) * p.QtyUM1
               FROM GA_tblEntry e JOIN MM_tblProductM p ON p.MRowID = e.MRowID
-             WHERE e.TransID IN ('OF', 'OT') AND p.MItemID <> '' AND e.DocumentDate <= Date2) q
+             WHERE e.TransID IN ('OF', 'OT') AND p.MItemID <> '' AND e.DocumentDate <= Date2
+            UNION ALL
+            SELECT v.TransID, v.DocumentDate, v.BranchID, v.ObjectID, IF(k.n = 1, m.MOMRowID1, m.MOMRowID2), m.StoreID, m.MItemID,
+                   m.MColorID, m.MSizeID, IF(k.n = 1, -1, 1) * m.QtyUM1
+              FROM MM_tblMove v JOIN MM_tblMoveM m ON m.MRowID = v.MRowID CROSS JOIN (SELECT 1 AS n UNION ALL SELECT 2) k
+             WHERE v.TransID = 'OM' AND m.MItemID <> '' AND v.DocumentDate <= Date2) q
       LEFT JOIN MM_tblOrder o ON o.MRowID = q.MOMRowID
       LEFT JOIN CL_tblObjectList c ON c.ObjectID = q.ObjectID LEFT JOIN CL_tblStoreList s ON s.StoreID = q.StoreID
       LEFT JOIN CL_tblItemList t ON t.ItemID = q.MItemID
@@ -86,7 +93,8 @@ END //
 
 -- Đối chiếu công nợ nguyên liệu: iReport 1 each vendor's material (the stores of kind iStore), 2 each material of the order MOID
 -- (any store); with what the vendor's orders of the period need of it by their norms (QtyOO), the movements of the period as in
--- OM_rptMaterialTrial, what the vendor holds at Date2 (QtyEnd) and what is still to send for those orders (QtyLeft = QtyOO - sent net).
+-- OM_rptMaterialTrial and the moves between orders (QtyOM: moved in less moved out; nothing by vendor), what the vendor holds at Date2
+-- (QtyEnd) and what is still to send for those orders (QtyLeft = QtyOO - sent net, moved in counted as sent).
 CREATE PROCEDURE OM_rptCompareM(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN ObjectID VARCHAR(50), IN MOID VARCHAR(50),
     IN StoreID VARCHAR(50), IN iStore TINYINT, IN iReport TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
@@ -110,8 +118,9 @@ BEGIN
            SUM(IF(m.DocumentDate >= Date1 AND m.TransID = 'OE', m.Qty, 0)) AS QtyOE,
            -SUM(IF(m.DocumentDate >= Date1 AND m.TransID = 'OI', m.Qty, 0)) AS QtyOI,
            -SUM(IF(m.DocumentDate >= Date1 AND m.TransID = 'OF', m.Qty, 0)) AS QtyOF,
-           SUM(IF(m.DocumentDate >= Date1 AND m.TransID = 'OT', m.Qty, 0)) AS QtyOT, SUM(IF(m.TransID = 'OO', 0, m.Qty)) AS QtyEnd,
-           SUM(IF(m.TransID = 'OO', m.Qty, 0)) - SUM(IF(m.TransID IN ('OE', 'OI') AND (ByOrder OR m.DocumentDate >= Date1), m.Qty, 0)) AS QtyLeft
+           SUM(IF(m.DocumentDate >= Date1 AND m.TransID = 'OT', m.Qty, 0)) AS QtyOT,
+           SUM(IF(m.DocumentDate >= Date1 AND m.TransID = 'OM', m.Qty, 0)) AS QtyOM, SUM(IF(m.TransID = 'OO', 0, m.Qty)) AS QtyEnd,
+           SUM(IF(m.TransID = 'OO', m.Qty, 0)) - SUM(IF(m.TransID IN ('OE', 'OI', 'OM') AND (ByOrder OR m.DocumentDate >= Date1), m.Qty, 0)) AS QtyLeft
       FROM OM_tmpMat m
      GROUP BY IF(IsBranch, m.BranchID, ''), m.ObjectID, m.ObjectName1, IF(ByOrder, m.MOID, ''), m.MItemID, m.ItemName1, m.MColorID,
            m.MSizeID, m.UMID1
