@@ -1,4 +1,4 @@
-Imports DevExpress.XtraGrid.Views.Grid
+﻿Imports DevExpress.XtraGrid.Views.Grid
 
 ' HT's timekeeping: time sheets entered by day rows (HTV) saved and reopened, a line that another sheet already holds refused,
 ' the clock's scans fetched from an attendance server (a database on this server, as its server row names) and worked into days
@@ -317,7 +317,8 @@ Public Class HTTests
             Dim report = main.MdiChildren.Last(Function(f) f.Name.StartsWith("HT_rpt"))
             Session.Press(report, "btnGrid")
             Dim grid = Session.Find(Of GridView)(report, "dgbGrid")
-            seen.Add(code & ":" & String.Join(";", Enumerable.Range(0, grid.RowCount).Select(Function(i) String.Join(",", cols.Where(Function(c) grid.Columns(c) IsNot Nothing).Select(Function(c) c & "=" & CStr(grid.GetRowCellValue(i, c)))))))
+            ' The test's own staff alone: other classes' employees stand in the reports over all staff.
+            seen.Add(code & ":" & String.Join(";", Enumerable.Range(0, grid.RowCount).Where(Function(i) grid.Columns("EmpID") Is Nothing OrElse CStr(grid.GetRowCellValue(i, "EmpID")).StartsWith("HTT")).Select(Function(i) String.Join(",", cols.Where(Function(c) grid.Columns(c) IsNot Nothing).Select(Function(c) c & "=" & CStr(grid.GetRowCellValue(i, c)))))))
             report.Dispose()
         Next
         Assert.Equal({"HT61:EmpID=HTT1,WorkHourT=1.00,ShiftID=HTT8,OffDay2=0.0000;EmpID=HTT2,WorkHourT=0.00,ShiftID=HTTP,OffDay2=1.0000",
