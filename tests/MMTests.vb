@@ -477,6 +477,7 @@ Public Class MMTests
         Dim screen = Session.Open("MS")
         Session.Enter(screen, "cmbMacCateID", "T38C")
         Session.Enter(screen, "cldDate2", Today.AddDays(6))
+        Assert.Equal({120D, 720D}, {Session.Find(Of Welvotro.Libs.JS_CalcEdit)(screen, "nudPlanDayMax").Value, Session.Find(Of Welvotro.Libs.JS_CalcEdit)(screen, "nudCapacity").Value})
         Session.Press(screen, "btnData")
         Dim items = Session.Find(Of GridView)(CType(Member(screen, "ucPage3"), Control), "dgvItem")
         Assert.Equal("120", CDec(items.GetDataRow(0)("RemainQty")).ToString("0"))
@@ -514,6 +515,23 @@ Public Class MMTests
         Exec("CALL MM_spMaster_Del('T38PS')")
     End Sub
 
+    ' The capacity reports over the 6 working days from today, 30 laid on machine A on a working day: what is left of the category's
+    ' 120 a day (MM56) and of machine A's 80 a day (MM57).
+    <Theory>
+    <InlineData("MM56", "MacCateID", "T38C", 690)>
+    <InlineData("MM57", "MachineID", "T38A", 450)>
+    Public Sub CapacityReport_ShowsWhatIsLeftOfTheMachinesOutput(code As String, key As String, value As String, expected As Decimal)
+        Machines()
+        Exec("INSERT INTO MM_tblMachineSche (MPMRowID, ViewI3ID, MachineID, PlanDate, PlanQty) VALUES ('T38PS', '" & Product & "||', 'T38A', CURDATE() + INTERVAL DAYOFWEEK(CURDATE()) = 1 DAY, 30)")
+        Dim screen = Session.Open(code)
+        Dim period = CType(GetType(MM.MM_rptMacCateCap).GetProperty("AP_PeriodDate1", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(screen), AP.AP_PeriodDate)
+        period.Date1 = Today : period.Date2 = Today.AddDays(6)
+        Session.Press(screen, "btnGrid")
+        Dim rows = Session.Find(Of GridView)(screen, "dgbGrid")
+        Assert.Equal(expected, Enumerable.Range(0, rows.RowCount).Where(Function(i) CStr(rows.GetRowCellValue(i, key)) = value).Sum(Function(i) CDec(rows.GetRowCellValue(i, "RemainQty"))))
+        Exec("CALL MM_spMaster_Del('T38PS')")
+    End Sub
+
     ' The sheet as AP_ImportExcel saves it (z<OutputName>_<sheet>).
     Private Shared Sub Sheet(name As String, columns As String)
         Exec("DROP TABLE IF EXISTS `z" & JS_OutputName & "_" & name & "`")
@@ -540,6 +558,7 @@ Public Class MMTests
         Exec("DELETE FROM `z" & JS_OutputName & "_MM_tmpNorm` WHERE MItemID = 'T38NONE'")
         norms.NormImp()
         Assert.Equal({"SX|" & Material & "|2.5"}, Rows("SELECT n.VerID, m.MItemID, CAST(m.QtyUM1 AS DECIMAL(18,1)) FROM MM_tblNorm n JOIN MM_tblNormM m ON m.MRowID = n.MRowID WHERE n.FItemID = '" & Product & "'"))
+        Assert.Equal({Product & "|SX|1"}, norms.NormList.Rows.Cast(Of DataRow).Select(Function(r) r("FItemID") & "|" & r("VerID") & "|" & CDec(r("Factor2")).ToString("0")))
         Items()
     End Sub
 

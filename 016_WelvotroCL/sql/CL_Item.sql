@@ -186,6 +186,7 @@ CREATE TABLE CL_tblItemList (
     iDecUM3        TINYINT UNSIGNED NOT NULL DEFAULT 0,
     Factor         DECIMAL(18,4) NOT NULL DEFAULT 0,
     Factor1        DECIMAL(18,4) NOT NULL DEFAULT 0,
+    Factor2        DECIMAL(18,4) AS (Factor1) VIRTUAL,
     Factor3        DECIMAL(18,4) NOT NULL DEFAULT 0,
     iItem          TINYINT UNSIGNED NOT NULL DEFAULT 0,
     iLevel         TINYINT UNSIGNED NOT NULL DEFAULT 0,
@@ -563,7 +564,7 @@ END //
 
 CREATE PROCEDURE CL_spItemList_Find(IN `Where` TEXT, IN IsCombo BOOLEAN, IN IsAdmin BOOLEAN, IN LoginID VARCHAR(20))
 BEGIN
-    SET @CL_sql = CONCAT('SELECT I.*, I.Factor1 AS Factor2, (SELECT g.ItemGrpName1 FROM CL_tblItemGrp g WHERE g.ItemGrpID = I.ItemGrpID) AS ItemGrpName, ',
+    SET @CL_sql = CONCAT('SELECT I.*, (SELECT g.ItemGrpName1 FROM CL_tblItemGrp g WHERE g.ItemGrpID = I.ItemGrpID) AS ItemGrpName, ',
                          '(SELECT u.UMName1 FROM CL_tblItemUM u WHERE u.UMID = I.UMID1) AS UMName, I.ItemName1 AS CellHint FROM CL_tblItemList I ',
                          CL_fnWhere(`Where`), ' ORDER BY I.ItemID');
     PREPARE CL_stmt FROM @CL_sql;

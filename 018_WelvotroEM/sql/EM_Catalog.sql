@@ -106,7 +106,8 @@ END //
 CREATE PROCEDURE EM_spCategory_Find(IN `Where` TEXT)
 BEGIN
     SET @EM_sql = CONCAT('SELECT Q.* FROM (SELECT t.MacCateID, t.MacCateName1, t.MacCateName2, t.IsMaint, t.IsTest, t.IsCap, t.IsLocked, ',
-                         't.CreatorID, t.CreatedDate FROM EM_tblCategory t) Q ', IFNULL(`Where`, ''), ' ORDER BY Q.MacCateID');
+                         't.CreatorID, t.CreatedDate, (SELECT IFNULL(SUM(MM_fnMacDayMax(e.MachineID)), 0) FROM EM_tblMachine e LEFT JOIN EM_tblModel m ON m.ModelID = e.ModelID ',
+                         'WHERE e.IsLocked = 0 AND COALESCE(NULLIF(e.MacCateID, ''''), m.MacCateID) = t.MacCateID) AS PlanDayMax FROM EM_tblCategory t) Q ', IFNULL(`Where`, ''), ' ORDER BY Q.MacCateID');
     PREPARE EM_stmt FROM @EM_sql;
     EXECUTE EM_stmt;
     DEALLOCATE PREPARE EM_stmt;

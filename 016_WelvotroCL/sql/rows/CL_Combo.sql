@@ -19,6 +19,7 @@ INSERT INTO AP_tblCombo (ComboID, ColField, ColCaption, ColWidth, ColIndex) VALU
 ('JobID', 'JobID', N'Mã', 80, 0), ('JobID', 'JobName1', N'Vụ việc', 200, 1),
 ('JobTitleID', 'JobTitleID', N'Mã', 80, 0), ('JobTitleID', 'JobTitleName1', N'Chức vụ', 200, 1),
 ('LocalID', 'LocalID', N'Mã', 80, 0), ('LocalID', 'LocalName1', N'Vị trí', 200, 1),
+('MacCateID', 'MacCateID', N'Mã', 80, 0), ('MacCateID', 'MacCateName1', N'Nhóm máy', 200, 1),
 ('MaritalID', 'MaritalID', N'Mã', 80, 0), ('MaritalID', 'MaritalName1', N'Hôn nhân', 200, 1),
 ('NationID', 'NationID', N'Mã', 80, 0), ('NationID', 'NationName1', N'Quốc gia', 200, 1),
 ('ObjGrpID', 'ObjGrpID', N'Mã', 80, 0), ('ObjGrpID', 'ObjGrpName1', N'Nhóm đối tượng', 200, 1),
