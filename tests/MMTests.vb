@@ -463,6 +463,7 @@ Public Class MMTests
         Exec("REPLACE INTO EM_tblModel (ModelID, MacCateID, WorkShift, ShiftHour) VALUES ('T38MD', 'T38C', 1, 8)")
         Exec("REPLACE INTO EM_tblMachine (MachineID, MachineName1, ModelID, MacCateID) VALUES ('T38A', 'Máy A', 'T38MD', 'T38C'), ('T38B', 'Máy B', 'T38MD', 'T38C')")
         Exec("REPLACE INTO MM_tblCapacityItem (MachineID, ItemPlanID, HourQty) VALUES ('T38A', 'T38K', 10), ('T38B', 'T38K', 5)")
+        Exec("DELETE FROM MM_tblCapacity WHERE MachineID IN ('T38A', 'T38B')")
         Exec("UPDATE CL_tblItemList SET ItemPlanID = 'T38K' WHERE ItemID = '" & Product & "'")
         Exec("DELETE FROM MM_tblMachineSche WHERE MPMRowID = 'T38PS'")
         Exec("REPLACE INTO MM_tblMaster (MRowID, MasterID, MasterDate) VALUES ('T38PS', 'T38P-S', CURDATE())")
@@ -513,6 +514,28 @@ Public Class MMTests
         Dim expected = Enumerable.Range(1, 3).Where(Function(d) Today.AddDays(d).DayOfWeek <> DayOfWeek.Sunday).Take(2).Select(Function(d) d.ToString())
         Assert.Equal(expected.Zip({"80", "40"}, Function(d, q) d & "|" & q), Rows("SELECT DATEDIFF(PlanDate, CURDATE()), CAST(PlanQty AS SIGNED) FROM MM_tblMachineSche WHERE MPMRowID = 'T38PS' ORDER BY PlanDate"))
         Exec("CALL MM_spMaster_Del('T38PS')")
+    End Sub
+
+    ' MMC: machine A's own shifts and its output an hour saved; reopened, it has them, and its output a day, which MS and the
+    ' capacity reports read, follows: 2 shifts of 8 hours at 12 an hour.
+    <Fact>
+    Public Sub Capacity_SavesAMachinesShiftsAndOutputAnHourAndTheyComeBackOnReopen()
+        Machines()
+        Dim screen = Session.Open("MMC")
+        Dim list = Session.Find(Of GridView)(screen, "dgvList")
+        list.FocusedRowHandle = Enumerable.Range(0, list.RowCount).Single(Function(i) CStr(list.GetRowCellValue(i, "MachineID")) = "T38A")
+        Application.DoEvents()
+        Session.Press(screen, "btnEdit")
+        Session.Enter(screen, "nudShiftEmp", 3D)
+        Session.Enter(screen, "nudShiftDay", 2D)
+        Dim lines = Session.Find(Of GridView)(screen, "dgvDetail")
+        lines.SetRowCellValue(0, "HourQty", 12D)
+        Session.Press(screen, "btnSave")
+        Assert.Equal({"3.00|2.00|8.00|T38K|12.0000"}, Rows("SELECT c.ShiftEmp, c.ShiftDay, c.ShiftHour, i.ItemPlanID, i.HourQty FROM MM_tblCapacity c JOIN MM_tblCapacityItem i ON i.MachineID = c.MachineID WHERE c.MachineID = 'T38A'"))
+        Assert.Equal({"192.0000"}, Rows("SELECT MM_fnMacDayMax('T38A')"))
+        Dim list2 = Session.Find(Of GridView)(Session.Open("MMC"), "dgvList")
+        Assert.Equal(2D, CDec(list2.GetRowCellValue(Enumerable.Range(0, list2.RowCount).Single(Function(i) CStr(list2.GetRowCellValue(i, "MachineID")) = "T38A"), "ShiftDay")))
+        Exec("DELETE FROM MM_tblCapacity WHERE MachineID = 'T38A'")
     End Sub
 
     ' The capacity reports over the 6 working days from today, 30 laid on machine A on a working day: what is left of the category's

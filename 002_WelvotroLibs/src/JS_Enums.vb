@@ -29,10 +29,11 @@ Public Enum JS_EditStatus As Byte
     Update = 2
     ModifyMore = 3
 End Enum
+' The screen's status as JS_ActionBar reads iStatus: iAdd browses the list (1), iEdit edits it (2).
 Public Enum JS_Statused As Byte
-    iView = 1
-    iAdd = 2
-    iEdit = 3
+    iView = 0
+    iAdd = 1
+    iEdit = 2
 End Enum
 Public Enum JS_iStatus As Byte
     BrowListOrEdit = 1
