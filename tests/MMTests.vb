@@ -538,6 +538,21 @@ Public Class MMTests
         Exec("DELETE FROM MM_tblCapacity WHERE MachineID = 'T38A'")
     End Sub
 
+    ' MNE: a norm's material line found, edited in the grid and saved; reopened, the line has its new quantity.
+    <Fact>
+    Public Sub NormEdit_SavesAMaterialLinesQuantityAndItComesBackOnReopen()
+        Norm()
+        Dim screen = Session.Open("MNE")
+        Dim grid = Session.Find(Of DevExpress.XtraGrid.Views.BandedGrid.BandedGridView)(screen, "dgbList")
+        Dim Line = Function(g As GridView) Enumerable.Range(0, g.RowCount).Single(Function(i) CStr(g.GetRowCellValue(i, "RowID")) = "T38N1M")
+        Session.Press(screen, "btnEdit")
+        grid.SetRowCellValue(Line(grid), "QtyUM1", 3D)
+        Session.Press(screen, "btnSave")
+        Assert.Equal({"3.000000"}, Rows("SELECT QtyUM1 FROM MM_tblNormM WHERE RowID = 'T38N1M'"))
+        Dim grid2 = Session.Find(Of DevExpress.XtraGrid.Views.BandedGrid.BandedGridView)(Session.Open("MNE"), "dgbList")
+        Assert.Equal(3D, CDec(grid2.GetRowCellValue(Line(grid2), "QtyUM1")))
+    End Sub
+
     ' The capacity reports over the 6 working days from today, 30 laid on machine A on a working day: what is left of the category's
     ' 120 a day (MM56) and of machine A's 80 a day (MM57).
     <Theory>
