@@ -553,6 +553,15 @@ Public Class MMTests
         Assert.Equal(3D, CDec(grid2.GetRowCellValue(Line(grid2), "QtyUM1")))
     End Sub
 
+    ' MNT: the norms found are tried into the user's trial table and shown from it.
+    <Fact>
+    Public Sub NormTrial_TakesTheNormsFoundIntoTheTrialTable()
+        Norm()
+        Dim grid = Session.Find(Of DevExpress.XtraGrid.Views.BandedGrid.BandedGridView)(Session.Open("MNT"), "dgbList")
+        Assert.Contains(Enumerable.Range(0, grid.RowCount), Function(i) CStr(grid.GetRowCellValue(i, "RowID")) = "T38N1M")
+        Assert.Equal({Material & "|2.500000"}, Rows("SELECT MItemID, QtyUM1 FROM `z" & JS_OutputName & "_MM_NormTrial` WHERE RowID = 'T38N1M'"))
+    End Sub
+
     ' The capacity reports over the 6 working days from today, 30 laid on machine A on a working day: what is left of the category's
     ' 120 a day (MM56) and of machine A's 80 a day (MM57).
     <Theory>
