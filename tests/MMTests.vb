@@ -562,6 +562,41 @@ Public Class MMTests
         Assert.Equal({Material & "|2.500000"}, Rows("SELECT MItemID, QtyUM1 FROM `z" & JS_OutputName & "_MM_NormTrial` WHERE RowID = 'T38N1M'"))
     End Sub
 
+    ' MW: a statistic of department T38W on machine A takes by its number the products that order T38O-21 still has to make (not
+    ' those of the department's other order) and saves 15 of its 40, shown again; the order then has 25 left to record.
+    <Fact>
+    Public Sub Statistic_TakesAnOrdersProductsByItsNumberAndTheOrderKeepsWhatIsLeft()
+        Machines()
+        Exec("UPDATE EM_tblCategory SET IsCap = 1 WHERE MacCateID = 'T38C'")
+        Exec("INSERT INTO CL_tblObjectList (ObjectID, ObjectName1, IsDepartment) VALUES ('T38W', 'Xưởng thống kê', 1) ON DUPLICATE KEY UPDATE IsDepartment = 1")
+        Exec("INSERT IGNORE INTO CL_tblStoreList (StoreID, StoreName1) VALUES ('T38K1', 'Kho thử')")
+        Exec("REPLACE INTO HT_tblShiftList (ShiftID, ShiftName1, ShiftHour, iShift) VALUES ('T38S', 'Ca thử', 8, 1)")
+        Exec("DELETE s, i FROM MM_tblStatistic s JOIN MM_tblStatisticItem i ON i.MRowID = s.MRowID WHERE i.MOMRowID = 'T38O21'")
+        Exec("REPLACE INTO MM_tblOrder (MRowID, OrderID, OrderDate, ObjectID, BranchID, TransID) VALUES ('T38O21', 'T38O-21', CURDATE(), 'T38W', '" & JS_BranchID & "', 'MO'), ('T38O22', 'T38O-22', CURDATE(), 'T38W', '" & JS_BranchID & "', 'MO')")
+        Exec("REPLACE INTO MM_tblOrderF (RowID, MRowID, StoreID, FItemID, QtyUM1) VALUES ('T38F21', 'T38O21', 'T38K1', '" & Product & "', 40), ('T38F22', 'T38O22', 'T38K1', '" & Product & "', 25)")
+        Dim screen = Session.Open("MW")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "cmbObjectID", "T38W")
+        Session.Enter(screen, "cmbMachineID", "T38A")
+        Session.Enter(screen, "cmbShiftID", "T38S")
+        Session.Enter(screen, "txtMemo1", "Thống kê thử")
+        Session.Find(Of DevExpress.Utils.FlyoutPanel)(screen, "flpTools").ShowPopup()
+        Session.Enter(screen, "txtMOID", "T38O-21")
+        Session.Press(screen, "btnMOID")
+        Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
+        Assert.Equal({"T38O21|40"}, Enumerable.Range(0, lines.RowCount).Select(Function(i) lines.GetRowCellValue(i, "MOMRowID") & "|" & CDec(lines.GetRowCellValue(i, "QtyUM1")).ToString("0")))
+        lines.SetRowCellValue(0, "QtyUM1", 15D)
+        Using Session.Answer(DialogResult.OK)
+            Session.Press(screen, "btnSave")
+        End Using
+        Assert.Equal({"T38A|15.0000"}, Rows("SELECT s.MachineID, i.QtyUM1 FROM MM_tblStatistic s JOIN MM_tblStatisticItem i ON i.MRowID = s.MRowID WHERE i.MOMRowID = 'T38O21'"))
+        Dim saved = Session.Find(Of GridView)(screen, "dgvItem")
+        Assert.Equal({"T38O-21|15"}, Enumerable.Range(0, saved.RowCount).Select(Function(i) saved.GetRowCellValue(i, "MOID") & "|" & CDec(saved.GetRowCellValue(i, "QtyUM1")).ToString("0")))
+        Assert.Equal({"25"}, Rows("CALL MM_spStatisticItem_GMO('T38O-21', CURDATE(), 'T38W', 1, 1)").Select(Function(r) CDec(r.Split("|"c)(8)).ToString("0")))
+        Exec("DELETE FROM MM_tblOrderF WHERE MRowID IN ('T38O21', 'T38O22')")
+        Exec("DELETE FROM MM_tblOrder WHERE MRowID IN ('T38O21', 'T38O22')")
+    End Sub
+
     ' The capacity reports over the 6 working days from today, 30 laid on machine A on a working day: what is left of the category's
     ' 120 a day (MM56) and of machine A's 80 a day (MM57).
     <Theory>

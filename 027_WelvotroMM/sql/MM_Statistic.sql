@@ -120,7 +120,9 @@ BEGIN
            i.IsScrap, i.EmpRowID, i.ViewF3ID, i.ViewI3ID, i.SOMRowID, i.SODRowID, i.MPMRowID, i.MOMRowID, i.iRow,
            SUBSTRING_INDEX(i.ViewI3ID, '|', 1) AS ItemID, IFNULL(c.ItemName1, '') AS ItemName1,
            SUBSTRING_INDEX(SUBSTRING_INDEX(i.ViewI3ID, '|', 2), '|', -1) AS ColorID, SUBSTRING_INDEX(i.ViewI3ID, '|', -1) AS SizeID,
-           IFNULL(o.OrderID, '') AS MOID, IFNULL(c.UMID1, '') AS UMID1, IFNULL(c.UMID2, '') AS UMID2, i.EmpRowID AS EmpID
+           IFNULL(o.OrderID, '') AS MOID, IFNULL(c.UMID1, '') AS UMID1, IFNULL(c.UMID2, '') AS UMID2, IFNULL(c.UMID3, '') AS UMID3, IFNULL(c.iDecUM, 0) AS iDecUM, IFNULL(c.iDecUM1, 0) AS iDecUM1, IFNULL(c.iDecUM2, 0) AS iDecUM2,
+           IFNULL(c.iDecUM3, 0) AS iDecUM3, IFNULL(c.Factor, 1) AS Factor, IFNULL(c.Factor1, 1) AS Factor1, IFNULL(c.Factor3, 0) AS Factor3,
+           IFNULL(c.IsAbc, 0) AS IsAbc, IFNULL(c.IsLotSeri, 0) AS IsLotSeri, i.EmpRowID AS EmpID
       FROM (SELECT i.RowID, i.MRowID, i.StoreID, i.AbcID, i.LotID, i.StepID, i.UMID, i.QtyUM, i.QtyUM1, i.QtyUM2, i.QtyUM3, i.IsScrap, i.EmpRowID, i.ViewF3ID, i.ViewI3ID, i.SOMRowID, i.SODRowID, i.MPMRowID, i.MOMRowID, i.iRow FROM MM_tblStatisticItem i WHERE NOT IFNULL(IsTemp, 0) AND i.MRowID = MRowID
             UNION ALL SELECT i.RowID, i.MRowID, i.StoreID, i.AbcID, i.LotID, i.StepID, i.UMID, i.QtyUM, i.QtyUM1, i.QtyUM2, i.QtyUM3, i.IsScrap, i.EmpRowID, i.ViewF3ID, i.ViewI3ID, i.SOMRowID, i.SODRowID, i.MPMRowID, i.MOMRowID, i.iRow FROM MM_tmpStatisticItem i WHERE IFNULL(IsTemp, 0) AND i.SessionID = MRowID) i
       LEFT JOIN CL_tblItemList c ON c.ItemID = SUBSTRING_INDEX(i.ViewI3ID, '|', 1) LEFT JOIN CL_tblItemLot l ON l.LotID = i.LotID
@@ -144,7 +146,8 @@ BEGIN
     END IF;
 END //
 
--- The products still to make of the production orders (MO) open on Date (of ObjectID when given), less what statistics recorded.
+-- The products still to make of the production orders (MO) open on Date (of ObjectID when given), less what statistics recorded: of the
+-- orders picked under SessionID (CZ_tblSelectedList), or when IsLoad of order number SessionID or the orders of the lines picked (CZ_tblItemList).
 CREATE PROCEDURE MM_spStatisticItem_GMO(IN SessionID VARCHAR(20), IN `Date` DATE, IN ObjectID VARCHAR(50), IN IsGroup BOOLEAN, IN IsLoad BOOLEAN)
 BEGIN
     SELECT '' AS RowID, f.StoreID, f.AbcID, f.LotID, '' AS LotNo, '' AS StepID, IFNULL(c.UMID1, '') AS UMID, 0 AS QtyUM,
@@ -152,9 +155,14 @@ BEGIN
                                AND i.ViewI3ID = CONCAT(f.FItemID, '|', f.FColorID, '|', f.FSizeID)), 0) AS QtyUM1,
            f.QtyUM2, 0 AS QtyUM3, f.IsScrap, '' AS EmpRowID, f.ViewF3ID, CONCAT(f.FItemID, '|', f.FColorID, '|', f.FSizeID) AS ViewI3ID,
            f.SOMRowID, f.SODRowID, f.MPMRowID, o.MRowID AS MOMRowID, f.iRow, f.FItemID AS ItemID, IFNULL(c.ItemName1, '') AS ItemName1,
-           f.FColorID AS ColorID, f.FSizeID AS SizeID, o.OrderID AS MOID, IFNULL(c.UMID1, '') AS UMID1, IFNULL(c.UMID2, '') AS UMID2, '' AS EmpID
+           f.FColorID AS ColorID, f.FSizeID AS SizeID, o.OrderID AS MOID, IFNULL(c.UMID1, '') AS UMID1, IFNULL(c.UMID2, '') AS UMID2,
+           IFNULL(c.UMID3, '') AS UMID3, IFNULL(c.iDecUM, 0) AS iDecUM, IFNULL(c.iDecUM1, 0) AS iDecUM1, IFNULL(c.iDecUM2, 0) AS iDecUM2,
+           IFNULL(c.iDecUM3, 0) AS iDecUM3, IFNULL(c.Factor, 1) AS Factor, IFNULL(c.Factor1, 1) AS Factor1, IFNULL(c.Factor3, 0) AS Factor3,
+           IFNULL(c.IsAbc, 0) AS IsAbc, IFNULL(c.IsLotSeri, 0) AS IsLotSeri, '' AS EmpID
       FROM MM_tblOrder o JOIN MM_tblOrderF f ON f.MRowID = o.MRowID LEFT JOIN CL_tblItemList c ON c.ItemID = f.FItemID
      WHERE o.TransID = 'MO' AND o.OrderDate <= IFNULL(`Date`, CURDATE()) AND (IFNULL(ObjectID, '') = '' OR o.ObjectID = ObjectID)
+       AND (o.MRowID IN (SELECT l.MRowID FROM CZ_tblSelectedList l WHERE l.SessionID = SessionID AND NOT IFNULL(IsLoad, 0))
+            OR (IFNULL(IsLoad, 0) AND (o.OrderID = SessionID OR o.MRowID IN (SELECT z.MOMRowID FROM CZ_tblItemList z WHERE z.SessionID = SessionID))))
      ORDER BY o.OrderID, f.iRow;
 END //
 
