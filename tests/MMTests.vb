@@ -463,6 +463,7 @@ Public Class MMTests
         Exec("REPLACE INTO EM_tblModel (ModelID, MacCateID, WorkShift, ShiftHour) VALUES ('T38MD', 'T38C', 1, 8)")
         Exec("REPLACE INTO EM_tblMachine (MachineID, MachineName1, ModelID, MacCateID) VALUES ('T38A', 'Máy A', 'T38MD', 'T38C'), ('T38B', 'Máy B', 'T38MD', 'T38C')")
         Exec("REPLACE INTO MM_tblCapacityItem (MachineID, ItemPlanID, HourQty) VALUES ('T38A', 'T38K', 10), ('T38B', 'T38K', 5)")
+        Exec("DELETE FROM MM_tblCapacity WHERE MachineID IN ('T38A', 'T38B')")
         Exec("UPDATE CL_tblItemList SET ItemPlanID = 'T38K' WHERE ItemID = '" & Product & "'")
         Exec("DELETE FROM MM_tblMachineSche WHERE MPMRowID = 'T38PS'")
         Exec("REPLACE INTO MM_tblMaster (MRowID, MasterID, MasterDate) VALUES ('T38PS', 'T38P-S', CURDATE())")
@@ -477,6 +478,7 @@ Public Class MMTests
         Dim screen = Session.Open("MS")
         Session.Enter(screen, "cmbMacCateID", "T38C")
         Session.Enter(screen, "cldDate2", Today.AddDays(6))
+        Assert.Equal({120D, 720D}, {Session.Find(Of Welvotro.Libs.JS_CalcEdit)(screen, "nudPlanDayMax").Value, Session.Find(Of Welvotro.Libs.JS_CalcEdit)(screen, "nudCapacity").Value})
         Session.Press(screen, "btnData")
         Dim items = Session.Find(Of GridView)(CType(Member(screen, "ucPage3"), Control), "dgvItem")
         Assert.Equal("120", CDec(items.GetDataRow(0)("RemainQty")).ToString("0"))
@@ -514,6 +516,104 @@ Public Class MMTests
         Exec("CALL MM_spMaster_Del('T38PS')")
     End Sub
 
+    ' MMC: machine A's own shifts and its output an hour saved; reopened, it has them, and its output a day, which MS and the
+    ' capacity reports read, follows: 2 shifts of 8 hours at 12 an hour.
+    <Fact>
+    Public Sub Capacity_SavesAMachinesShiftsAndOutputAnHourAndTheyComeBackOnReopen()
+        Machines()
+        Dim screen = Session.Open("MMC")
+        Dim list = Session.Find(Of GridView)(screen, "dgvList")
+        list.FocusedRowHandle = Enumerable.Range(0, list.RowCount).Single(Function(i) CStr(list.GetRowCellValue(i, "MachineID")) = "T38A")
+        Application.DoEvents()
+        Session.Press(screen, "btnEdit")
+        Session.Enter(screen, "nudShiftEmp", 3D)
+        Session.Enter(screen, "nudShiftDay", 2D)
+        Dim lines = Session.Find(Of GridView)(screen, "dgvDetail")
+        lines.SetRowCellValue(0, "HourQty", 12D)
+        Session.Press(screen, "btnSave")
+        Assert.Equal({"3.00|2.00|8.00|T38K|12.0000"}, Rows("SELECT c.ShiftEmp, c.ShiftDay, c.ShiftHour, i.ItemPlanID, i.HourQty FROM MM_tblCapacity c JOIN MM_tblCapacityItem i ON i.MachineID = c.MachineID WHERE c.MachineID = 'T38A'"))
+        Assert.Equal({"192.0000"}, Rows("SELECT MM_fnMacDayMax('T38A')"))
+        Dim list2 = Session.Find(Of GridView)(Session.Open("MMC"), "dgvList")
+        Assert.Equal(2D, CDec(list2.GetRowCellValue(Enumerable.Range(0, list2.RowCount).Single(Function(i) CStr(list2.GetRowCellValue(i, "MachineID")) = "T38A"), "ShiftDay")))
+        Exec("DELETE FROM MM_tblCapacity WHERE MachineID = 'T38A'")
+    End Sub
+
+    ' MNE: a norm's material line found, edited in the grid and saved; reopened, the line has its new quantity.
+    <Fact>
+    Public Sub NormEdit_SavesAMaterialLinesQuantityAndItComesBackOnReopen()
+        Norm()
+        Dim screen = Session.Open("MNE")
+        Dim grid = Session.Find(Of DevExpress.XtraGrid.Views.BandedGrid.BandedGridView)(screen, "dgbList")
+        Dim Line = Function(g As GridView) Enumerable.Range(0, g.RowCount).Single(Function(i) CStr(g.GetRowCellValue(i, "RowID")) = "T38N1M")
+        Session.Press(screen, "btnEdit")
+        grid.SetRowCellValue(Line(grid), "QtyUM1", 3D)
+        Session.Press(screen, "btnSave")
+        Assert.Equal({"3.000000"}, Rows("SELECT QtyUM1 FROM MM_tblNormM WHERE RowID = 'T38N1M'"))
+        Dim grid2 = Session.Find(Of DevExpress.XtraGrid.Views.BandedGrid.BandedGridView)(Session.Open("MNE"), "dgbList")
+        Assert.Equal(3D, CDec(grid2.GetRowCellValue(Line(grid2), "QtyUM1")))
+    End Sub
+
+    ' MNT: the norms found are tried into the user's trial table and shown from it.
+    <Fact>
+    Public Sub NormTrial_TakesTheNormsFoundIntoTheTrialTable()
+        Norm()
+        Dim grid = Session.Find(Of DevExpress.XtraGrid.Views.BandedGrid.BandedGridView)(Session.Open("MNT"), "dgbList")
+        Assert.Contains(Enumerable.Range(0, grid.RowCount), Function(i) CStr(grid.GetRowCellValue(i, "RowID")) = "T38N1M")
+        Assert.Equal({Material & "|2.500000"}, Rows("SELECT MItemID, QtyUM1 FROM `z" & JS_OutputName & "_MM_NormTrial` WHERE RowID = 'T38N1M'"))
+    End Sub
+
+    ' MW: a statistic of department T38W on machine A takes by its number the products that order T38O-21 still has to make (not
+    ' those of the department's other order) and saves 15 of its 40, shown again; the order then has 25 left to record.
+    <Fact>
+    Public Sub Statistic_TakesAnOrdersProductsByItsNumberAndTheOrderKeepsWhatIsLeft()
+        Machines()
+        Exec("UPDATE EM_tblCategory SET IsCap = 1 WHERE MacCateID = 'T38C'")
+        Exec("INSERT INTO CL_tblObjectList (ObjectID, ObjectName1, IsDepartment) VALUES ('T38W', 'Xưởng thống kê', 1) ON DUPLICATE KEY UPDATE IsDepartment = 1")
+        Exec("INSERT IGNORE INTO CL_tblStoreList (StoreID, StoreName1) VALUES ('T38K1', 'Kho thử')")
+        Exec("REPLACE INTO HT_tblShiftList (ShiftID, ShiftName1, ShiftHour, iShift) VALUES ('T38S', 'Ca thử', 8, 1)")
+        Exec("DELETE s, i FROM MM_tblStatistic s JOIN MM_tblStatisticItem i ON i.MRowID = s.MRowID WHERE i.MOMRowID = 'T38O21'")
+        Exec("REPLACE INTO MM_tblOrder (MRowID, OrderID, OrderDate, ObjectID, BranchID, TransID) VALUES ('T38O21', 'T38O-21', CURDATE(), 'T38W', '" & JS_BranchID & "', 'MO'), ('T38O22', 'T38O-22', CURDATE(), 'T38W', '" & JS_BranchID & "', 'MO')")
+        Exec("REPLACE INTO MM_tblOrderF (RowID, MRowID, StoreID, FItemID, QtyUM1) VALUES ('T38F21', 'T38O21', 'T38K1', '" & Product & "', 40), ('T38F22', 'T38O22', 'T38K1', '" & Product & "', 25)")
+        Dim screen = Session.Open("MW")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "cmbObjectID", "T38W")
+        Session.Enter(screen, "cmbMachineID", "T38A")
+        Session.Enter(screen, "cmbShiftID", "T38S")
+        Session.Enter(screen, "txtMemo1", "Thống kê thử")
+        Session.Find(Of DevExpress.Utils.FlyoutPanel)(screen, "flpTools").ShowPopup()
+        Session.Enter(screen, "txtMOID", "T38O-21")
+        Session.Press(screen, "btnMOID")
+        Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
+        Assert.Equal({"T38O21|40"}, Enumerable.Range(0, lines.RowCount).Select(Function(i) lines.GetRowCellValue(i, "MOMRowID") & "|" & CDec(lines.GetRowCellValue(i, "QtyUM1")).ToString("0")))
+        lines.SetRowCellValue(0, "QtyUM1", 15D)
+        Using Session.Answer(DialogResult.OK)
+            Session.Press(screen, "btnSave")
+        End Using
+        Assert.Equal({"T38A|15.0000"}, Rows("SELECT s.MachineID, i.QtyUM1 FROM MM_tblStatistic s JOIN MM_tblStatisticItem i ON i.MRowID = s.MRowID WHERE i.MOMRowID = 'T38O21'"))
+        Dim saved = Session.Find(Of GridView)(screen, "dgvItem")
+        Assert.Equal({"T38O-21|15"}, Enumerable.Range(0, saved.RowCount).Select(Function(i) saved.GetRowCellValue(i, "MOID") & "|" & CDec(saved.GetRowCellValue(i, "QtyUM1")).ToString("0")))
+        Assert.Equal({"25"}, Rows("CALL MM_spStatisticItem_GMO('T38O-21', CURDATE(), 'T38W', 1, 1)").Select(Function(r) CDec(r.Split("|"c)(8)).ToString("0")))
+        Exec("DELETE FROM MM_tblOrderF WHERE MRowID IN ('T38O21', 'T38O22')")
+        Exec("DELETE FROM MM_tblOrder WHERE MRowID IN ('T38O21', 'T38O22')")
+    End Sub
+
+    ' The capacity reports over the 6 working days from today, 30 laid on machine A on a working day: what is left of the category's
+    ' 120 a day (MM56) and of machine A's 80 a day (MM57).
+    <Theory>
+    <InlineData("MM56", "MacCateID", "T38C", 690)>
+    <InlineData("MM57", "MachineID", "T38A", 450)>
+    Public Sub CapacityReport_ShowsWhatIsLeftOfTheMachinesOutput(code As String, key As String, value As String, expected As Decimal)
+        Machines()
+        Exec("INSERT INTO MM_tblMachineSche (MPMRowID, ViewI3ID, MachineID, PlanDate, PlanQty) VALUES ('T38PS', '" & Product & "||', 'T38A', CURDATE() + INTERVAL DAYOFWEEK(CURDATE()) = 1 DAY, 30)")
+        Dim screen = Session.Open(code)
+        Dim period = CType(GetType(MM.MM_rptMacCateCap).GetProperty("AP_PeriodDate1", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(screen), AP.AP_PeriodDate)
+        period.Date1 = Today : period.Date2 = Today.AddDays(6)
+        Session.Press(screen, "btnGrid")
+        Dim rows = Session.Find(Of GridView)(screen, "dgbGrid")
+        Assert.Equal(expected, Enumerable.Range(0, rows.RowCount).Where(Function(i) CStr(rows.GetRowCellValue(i, key)) = value).Sum(Function(i) CDec(rows.GetRowCellValue(i, "RemainQty"))))
+        Exec("CALL MM_spMaster_Del('T38PS')")
+    End Sub
+
     ' The sheet as AP_ImportExcel saves it (z<OutputName>_<sheet>).
     Private Shared Sub Sheet(name As String, columns As String)
         Exec("DROP TABLE IF EXISTS `z" & JS_OutputName & "_" & name & "`")
@@ -540,6 +640,7 @@ Public Class MMTests
         Exec("DELETE FROM `z" & JS_OutputName & "_MM_tmpNorm` WHERE MItemID = 'T38NONE'")
         norms.NormImp()
         Assert.Equal({"SX|" & Material & "|2.5"}, Rows("SELECT n.VerID, m.MItemID, CAST(m.QtyUM1 AS DECIMAL(18,1)) FROM MM_tblNorm n JOIN MM_tblNormM m ON m.MRowID = n.MRowID WHERE n.FItemID = '" & Product & "'"))
+        Assert.Equal({Product & "|SX|1"}, norms.NormList.Rows.Cast(Of DataRow).Select(Function(r) r("FItemID") & "|" & r("VerID") & "|" & CDec(r("Factor2")).ToString("0")))
         Items()
     End Sub
 
