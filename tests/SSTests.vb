@@ -93,13 +93,16 @@ Public Class SSTests
         End Try
     End Sub
 
-    ' The label-issuing screen as an entry screen's F10 opens it (OF): the item picked among the entry's, weighed on the scale
-    ' less its packing, is issued as a label of the entry (Add: saved, and the screen ready for the next), listed among the
+    ' The label-issuing screen as an entry screen's F10 opens it (OF): the production order typed lists its finished lines, and
+    ' the line picked, weighed on the scale less its packing, is issued as a label of that line and its sales order (Add: saved, and the screen ready for the next), listed among the
     ' session's scans and counted for the opener to take.
     <Fact>
     Public Sub LabelIsWeighedAndIssued()
         Store()
-        Exec("DELETE FROM SS_tblIdentityList WHERE RdRowID = 'T9SSE1'")
+        Exec("DELETE FROM SS_tblIdentityList WHERE RdRowID = 'T9SSF1'")
+        Exec("INSERT IGNORE INTO MM_tblOrder (MRowID, OrderID, BranchID) VALUES ('T9SSM', 'T9SSE1', '" & JS_BranchID & "')")
+        Exec("INSERT IGNORE INTO MM_tblOrderF (RowID, MRowID, SOMRowID, StoreID, FItemID, QtyUM1, IsScrap) VALUES " &
+             "('T9SSF1', 'T9SSM', 'T9SSO', 'T9SSK', 'T9SSW', 100, 0), ('T9SSF2', 'T9SSM', 'T9SSO', 'T9SSK', 'T9SSW', 5, 1)")
         Dim issue As New SS_frmIdentityWget With {.TransIV = "OF", .BranchID = JS_BranchID, .ObjectID1 = "", .ObjectID2 = "", .StageID = "",
                                                  .SessionID = "T9SSG", .MenuAllow = New JS_MenuAllow With {.MenuID = "OF"}}
         Dim listed As Object = Nothing
@@ -116,14 +119,22 @@ Public Class SSTests
                                          Session.Enter(f, "txtEntryID", "T9SSE1")
                                          KeyPress(Session.Find(Of Control)(f, "txtEntryID"), Keys.Enter)
                                          Dim items = Session.Find(Of GridView)(f, "dgvItem")
-                                         items.FocusedRowHandle = Enumerable.Range(0, items.RowCount).Single(Function(r) "T9SSW".Equals(items.GetRowCellValue(r, "ItemID")))
-                                         Click(items, items.FocusedRowHandle, "ItemID", 1)
+                                         Assert.Equal({"T9SSF1"}, Enumerable.Range(0, items.RowCount).Select(Function(r) CStr(items.GetRowCellValue(r, "RdRowID"))))
+                                         items.FocusedRowHandle = 0
+                                         Click(items, 0, "ItemID", 1)
                                      End Sub)
         Assert.Equal(1, issue.ScanCount)
-        Dim label = Table("SELECT IdentityID, TransID, ItemID, StoreID, KgNet, QtyUM1, QtyUM2, QtyUM3 FROM SS_tblIdentityList WHERE RdRowID = 'T9SSE1'")
+        Dim label = Table("SELECT IdentityID, TransID, SORowID, ItemID, StoreID, KgNet, QtyUM1, QtyUM2, QtyUM3 FROM SS_tblIdentityList WHERE RdRowID = 'T9SSF1'")
         Assert.Equal(1, label.Rows.Count)
-        Assert.Equal({CStr(listed), "OF", "T9SSW", "T9SSK", "25", "25", "50", "50"},
+        Assert.Equal({CStr(listed), "OF", "T9SSO", "T9SSW", "T9SSK", "25", "25", "50", "50"},
                      label.Rows(0).ItemArray.Select(Function(v) If(TypeOf v Is Decimal, CDec(v).ToString("0.##"), CStr(v))))
+        ' The order's lines count their labels (what the line's cap checks); the scrap line is listed only for a scrap setup.
+        For Each scrap In {False, True}
+            Dim lines As New SS_clsIdentityList With {.TransIV = "OF", .OrderID = "", .EntryID = "T9SSE1", .IsScrap = scrap}
+            lines.Wget()
+            Assert.Equal(If(scrap, "T9SSF2 5 0", "T9SSF1 100 25"), String.Join(" ", lines.ListData.Rows.Cast(Of DataRow).Select(
+                Function(r) r!RdRowID & " " & CDec(r!QtyUM1MX).ToString("0.##") & " " & CDec(r!QtyUM1SS).ToString("0.##"))))
+        Next
     End Sub
 
     ' The weigh-again screen as an entry screen's F11 opens it (IE): the label scanned comes back with its item, store and

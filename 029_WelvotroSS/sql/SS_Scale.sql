@@ -65,18 +65,28 @@ BEGIN
 END //
 
 -- Items that can be weighed into labels, one row a branch and item, with the totals labelled so far for the order or entry.
-CREATE PROCEDURE SS_spIdentityList_Wget(IN TransIV VARCHAR(10), IN OrderID VARCHAR(20), IN ObjectID1 VARCHAR(50), IN ObjectID2 VARCHAR(50),
-    IN StageID VARCHAR(50), IN EntryID VARCHAR(20), IN IsScrap BOOLEAN)
+CREATE PROCEDURE SS_spIdentityList_Wget(IN TransIV VARCHAR(10), IN OrderID VARCHAR(50), IN ObjectID1 VARCHAR(50), IN ObjectID2 VARCHAR(50),
+    IN StageID VARCHAR(50), IN EntryID VARCHAR(50), IN IsScrap BOOLEAN)
 BEGIN
-    SELECT b.BranchID, IFNULL(NULLIF(EntryID, ''), IFNULL(OrderID, '')) AS RdRowID, IFNULL(TransIV, '') AS TransID, IFNULL(OrderID, '') AS SOMRowID,
-           IFNULL((SELECT MIN(s.StoreID) FROM CL_tblStoreList s), '') AS StoreID, '' AS LocalID, CONCAT(i.ItemID, '||') AS ViewI3ID,
+    -- The lines of the production order typed as EntryID (its finished items, scrap or not as the setup says, within the sales
+    -- order OrderID where one is typed too), else those of the sales order OrderID; a label counts against its line (RdRowID).
+    SELECT d.BranchID, d.RdRowID, IFNULL(TransIV, '') AS TransID, d.SOMRowID, d.StoreID, '' AS LocalID,
+           CONCAT(d.ItemID, '|', d.ColorID, '|', d.SizeID) AS ViewI3ID,
            i.ItemID, i.ItemName1, i.UMID1, i.UMID2, i.UMID3, i.IsAbc, i.iDecUM1, i.iDecUM2, i.iDecUM3, i.Factor1, i.Factor3,
-           0 AS Factor2M, 0 AS Factor3M, 0 AS FactorQ, 0 AS QtyUM1MX,
-           IFNULL((SELECT SUM(l.QtyUM1) FROM SS_tblIdentityList l WHERE l.ItemID = i.ItemID AND l.BranchID = b.BranchID
-                      AND l.RdRowID = IFNULL(NULLIF(EntryID, ''), IFNULL(OrderID, ''))), 0) AS QtyUM1SS,
+           0 AS Factor2M, 0 AS Factor3M, 0 AS FactorQ, d.QtyUM1 AS QtyUM1MX,
+           IFNULL((SELECT SUM(l.QtyUM1) FROM SS_tblIdentityList l WHERE l.RdRowID = d.RdRowID), 0) AS QtyUM1SS,
            CONCAT(i.ItemID, ' ', i.ItemName1) AS CellHint
-      FROM CL_tblItemList i CROSS JOIN AD_tblBranchList b
-     ORDER BY b.BranchID, i.ItemID;
+      FROM (SELECT m.BranchID, f.RowID AS RdRowID, f.SOMRowID, f.StoreID, f.FItemID AS ItemID, f.FColorID AS ColorID,
+                   f.FSizeID AS SizeID, f.QtyUM1, f.iRow
+              FROM MM_tblOrder m JOIN MM_tblOrderF f ON f.MRowID = m.MRowID
+             WHERE IFNULL(EntryID, '') <> '' AND m.OrderID = EntryID AND f.IsScrap = IFNULL(IsScrap, 0)
+               AND (IFNULL(OrderID, '') = '' OR f.SOMRowID IN (SELECT so.MRowID FROM SM_tblOrder so WHERE so.OrderID = OrderID))
+            UNION ALL
+            SELECT o.BranchID, t.RowID, o.MRowID, t.StoreID, t.ItemID, t.ColorID, t.SizeID, t.QtyUM1, t.iRow
+              FROM SM_tblOrder o JOIN SM_tblOrderItem t ON t.MRowID = o.MRowID
+             WHERE IFNULL(EntryID, '') = '' AND o.OrderID = OrderID) d
+      JOIN CL_tblItemList i ON i.ItemID = d.ItemID
+     ORDER BY d.iRow, d.RdRowID;
 END //
 
 -- An item found by its barcode or code, to weigh on the document EntryID.
