@@ -165,6 +165,35 @@ Public Class SSTests
                      scanned.Rows(0).ItemArray.Select(Function(v) If(TypeOf v Is Decimal, CDec(v).ToString("0.##"), CStr(v))))
     End Sub
 
+    ' The truck scale (YPVW): a truck checked in (btnCheckin) is weighed on the scale and saved as a ticket of the day, which
+    ' the screen lists; the same truck can't check in again while it is in and not yet out.
+    <Fact>
+    Public Sub TruckIsWeighedIn()
+        Exec("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, IsCustomer) VALUES ('T9SSC', 'Khách cân thử', 1)")
+        Exec("INSERT IGNORE INTO CL_tblTruckList (TruckID, TruckName1, ObjectID, RegisterNo, Driver) VALUES ('T9SST', 'Xe cân thử', 'T9SSC', '51C-T9', 'Tài xế thử')")
+        JS_dtObject = Nothing   ' the objects again, with the customer added
+        Exec("DELETE FROM SS_tblWeighing WHERE DevTruckID = 'T9SST'")
+        Dim screen = Session.Open("YPVW")
+        Try
+            For Each again In {False, True}
+                Weigh(Of SS_frmWeighing1)(15200D, Sub() Session.Press(screen, "btnCheckin"),
+                                          Sub(f)
+                                              Session.Enter(f, "optDevCode", "Nhập hàng")
+                                              Session.Enter(f, "slkTruckID", "T9SST")
+                                              Session.Press(f, "btnSave")
+                                          End Sub, gross:="nudSerial")
+                Dim tickets = Table("SELECT DevCode, ObjectID, RegisterNo, Driver, Weight1, Weight2 FROM SS_tblWeighing WHERE DevTruckID = 'T9SST'")
+                Assert.Equal(1, tickets.Rows.Count)
+                Assert.Equal({"Nhập hàng", "T9SSC", "51C-T9", "Tài xế thử", "15200", "0"},
+                             tickets.Rows(0).ItemArray.Select(Function(v) If(TypeOf v Is Decimal, CDec(v).ToString("0.##"), CStr(v))))
+            Next
+            Dim list = Session.Find(Of GridView)(screen, "dgbList")
+            Assert.Single(Enumerable.Range(0, list.RowCount).Where(Function(r) "T9SST".Equals(list.GetRowCellValue(r, "DevTruckID"))))
+        Finally
+            screen.Close()
+        End Try
+    End Sub
+
     ''' <summary>Store T9SSK of the branch, and item T9SSW (KG, M, M; 1 kg = 2 m), in the lists the screens read.</summary>
     Private Shared Sub Store()
         Exec("INSERT IGNORE INTO CL_tblStoreList (StoreID, StoreName1, BranchID, iStore) VALUES ('T9SSK', 'Kho cân thử', '" & JS_BranchID & "', 1)")
@@ -336,7 +365,8 @@ Public Class SSTests
     ' reached the screen's gross box, scan (if any) scans a label on it, and once the weight is there (again), work weighs on it.
     ' The screen is closed whatever happens, and any other modal window (a port that doesn't open is told in a message) is
     ' answered.
-    Private Shared Sub Weigh(Of T As Form)(weight As Decimal, open As Action, work As Action(Of T), Optional scan As Action(Of T) = Nothing)
+    Private Shared Sub Weigh(Of T As Form)(weight As Decimal, open As Action, work As Action(Of T), Optional scan As Action(Of T) = Nothing,
+                                           Optional gross As String = "nudKgGross")
         Dim link = IO.Path.Combine(IO.Path.GetTempPath(), "welvotro-scale-test")
         Dim exe = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(SSTests).Assembly.Location), "ScaleService.exe")
         Dim scale = Process.Start(New ProcessStartInfo("mono", """" & exe & """ """ & link & """ " & weight.ToString(Globalization.CultureInfo.InvariantCulture)) With {
@@ -352,7 +382,7 @@ Public Class SSTests
                 If f Is Nothing OrElse weighed Then Exit Sub
                 If until = Nothing Then until = Now.AddSeconds(20)   ' the weight must come within 20 s of the screen's showing
                 Try
-                    If Session.Find(Of JS_CalcEdit)(f, "nudKgGross").Value <> weight Then
+                    If Session.Find(Of JS_CalcEdit)(f, gross).Value <> weight Then
                         If Now < until Then Exit Sub
                         Throw New TimeoutException("no weight from the scale")
                     End If
