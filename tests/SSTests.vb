@@ -166,9 +166,9 @@ Public Class SSTests
     End Sub
 
     ' The truck scale (YPVW): a truck checked in (btnCheckin) is weighed on the scale and saved as a ticket of the day, which
-    ' the screen lists; the same truck can't check in again while it is in and not yet out.
+    ' the screen lists; the same truck can't check in again while it is in, and checks out (its ticket scanned) weighed again.
     <Fact>
-    Public Sub TruckIsWeighedIn()
+    Public Sub TruckIsWeighedInAndOut()
         Exec("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, IsCustomer) VALUES ('T9SSC', 'Khách cân thử', 1)")
         Exec("INSERT IGNORE INTO CL_tblTruckList (TruckID, TruckName1, ObjectID, RegisterNo, Driver) VALUES ('T9SST', 'Xe cân thử', 'T9SSC', '51C-T9', 'Tài xế thử')")
         JS_dtObject = Nothing   ' the objects again, with the customer added
@@ -189,6 +189,16 @@ Public Class SSTests
             Next
             Dim list = Session.Find(Of GridView)(screen, "dgbList")
             Assert.Single(Enumerable.Range(0, list.RowCount).Where(Function(r) "T9SST".Equals(list.GetRowCellValue(r, "DevTruckID"))))
+            ' Out (its ticket scanned): with no stock note on the ticket, a truck 100 kg heavier is kept in; 20 kg is let out.
+            Dim ticket = CStr(Table("SELECT mRowID FROM SS_tblWeighing WHERE DevTruckID = 'T9SST'").Rows(0)(0))
+            For Each weight In {15300D, 15220D}
+                Weigh(Of SS_frmWeighing2)(weight, Sub()
+                                                      Session.Enter(screen, "txtScanID", ticket)
+                                                      KeyPress(Session.Find(Of Control)(screen, "txtScanID"), Keys.Enter)
+                                                  End Sub,
+                                          Sub(f) Session.Press(f, "btnSave"), gross:="nudSerial")
+                Assert.Equal(If(weight = 15220D, 15220D, 0D), CDec(Table("SELECT Weight2 FROM SS_tblWeighing WHERE DevTruckID = 'T9SST'").Rows(0)(0)))
+            Next
         Finally
             screen.Close()
         End Try
