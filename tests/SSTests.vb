@@ -16,14 +16,31 @@ Public Class SSTests
         End With
     End Sub
 
-    ' The containers (SSCN) and the truck scale tickets (YPVW) open from their menus with no error.
+    ' The containers (SSCN, from YP's menu): a container added and saved is listed when the screen opens again; a second one of
+    ' the same number is refused.
     <Fact>
-    Public Sub ScreensOpenFromTheirMenus()
-        For Each code In {"SSCN", "YPVW"}
-            Dim screen = Session.Open(code)
-            Assert.True(screen.Visible, code)
-            screen.Close()
+    Public Sub ContainerIsSavedAndListed()
+        Exec("DELETE FROM SS_tblContList WHERE ContNo = 'T9SSCONT'")
+        For Each again In {False, True}
+            Dim screen = Session.Open("SSCN")
+            Try
+                Session.Press(screen, "btnAdd")
+                Session.Enter(screen, "txtContNo", "T9SSCONT")
+                Session.Enter(screen, "txtContType", "40HC")
+                Session.Press(screen, "btnSave")
+                Assert.Equal(again, Session.Find(Of Button)(screen, "btnSave").Enabled)   ' refused: still adding
+            Finally
+                screen.Close()
+            End Try
         Next
+        Assert.Equal(1, Table("SELECT ContType FROM SS_tblContList WHERE ContNo = 'T9SSCONT' AND ContType = '40HC'").Rows.Count)
+        Dim reopened = Session.Open("SSCN")
+        Try
+            Dim list = Session.Find(Of GridView)(reopened, "dgvList")
+            Assert.Single(Enumerable.Range(0, list.RowCount).Where(Function(r) "T9SSCONT".Equals(list.GetRowCellValue(r, "ContNo"))))
+        Finally
+            reopened.Close()
+        End Try
     End Sub
 
     ' A label weighed as the Excel screen saves it takes the day's next number; weighed again (Rget) it comes back with its
