@@ -154,6 +154,30 @@ Public Class SSTests
         Next
     End Sub
 
+    ' The daily list that the label-issuing screen's btnDaily opens: the department's daily report lines of the day and shift,
+    ' each picked (double click) with its machine, item, and the production and sales order numbers the labels load by.
+    <Fact>
+    Public Sub DailyListPicksTheMachinesOrderLine()
+        Exec("INSERT IGNORE INTO MM_tblOrder (MRowID, OrderID, BranchID) VALUES ('T9SSM', 'T9SSE1', '" & JS_BranchID & "')")
+        Exec("INSERT IGNORE INTO MM_tblOrderF (RowID, MRowID, SOMRowID, StoreID, FItemID, QtyUM1) VALUES ('T9SSF1', 'T9SSM', 'T9SSO', 'T9SSK', 'T9SSW', 100)")
+        Exec("INSERT IGNORE INTO SM_tblOrder (MRowID, OrderID, BranchID) VALUES ('T9SSO', 'T9SSSO', '" & JS_BranchID & "')")
+        Exec("DELETE FROM YP_tblDailyWork WHERE MRowID = 'T9SSDL'")
+        Exec("DELETE FROM YP_tblDailyList WHERE MRowID = 'T9SSDL'")
+        Exec("INSERT INTO YP_tblDailyList (MRowID, TransID, DepartID, WorkDate, ShiftCode) VALUES ('T9SSDL', 'YPW', 'T9SSD', CURDATE(), '1N')")
+        Exec("INSERT INTO YP_tblDailyWork (RowID, MRowID, ShiftSub, MachineID, ViewI3ID, MOfRowID) VALUES " &
+             "('T9SSDW1', 'T9SSDL', '1N1', 'T9SSMC', 'T9SSW||', 'T9SSF1'), ('T9SSDW2', 'T9SSDL', '2N1', 'T9SSMC2', 'T9SSW||', 'T9SSF1')")
+        Dim daily As New SS_frmDailyList With {.DepartID = "T9SSD", .WorkDate = Today, .ShiftSub = "1N1", .MenuAllow = New JS_MenuAllow With {.MenuID = "SSWD"}}
+        daily.Show()
+        Try
+            Dim lines = Session.Find(Of GridView)(daily, "dgvList")
+            Assert.Equal(1, lines.RowCount)
+            Click(lines, 0, "MachineID")
+            Assert.Equal({"T9SSMC", "T9SSE1", "T9SSSO", "T9SSW"}, {daily.MachineID, daily.MOID, daily.SOID, daily.ItemID})
+        Finally
+            daily.Close()
+        End Try
+    End Sub
+
     ' The weigh-again screen as an entry screen's F11 opens it (IE): the label scanned comes back with its item, store and
     ' packing; the weight read again from the scale less that packing is saved with its quantities on the scan session, and
     ' the label is counted for the opener to take.

@@ -144,12 +144,18 @@ END //
 -- The day's labels of a shift, one row a machine, order and item, with their totals.
 CREATE PROCEDURE SS_spDailyList_Load(IN DepartID VARCHAR(50), IN WorkDate DATE, IN ShiftSub VARCHAR(10))
 BEGIN
-    SELECT l.MachineID, '' AS MOID, l.SORowID AS SOID, l.ItemID AS FItemID, IFNULL(i.ItemName1, '') AS ItemName1, COUNT(*) AS RollCount,
-           SUM(l.KgNet) AS KgNet, SUM(l.QtyUM1) AS QtyUM1, SUM(l.QtyUM2) AS QtyUM2, SUM(l.QtyUM3) AS QtyUM3
-      FROM SS_tblIdentityList l LEFT JOIN CL_tblItemList i ON i.ItemID = l.ItemID
-     WHERE l.WorkDate = WorkDate AND (IFNULL(ShiftSub, '') = '' OR l.ShiftSub = ShiftSub)
-     GROUP BY l.MachineID, l.SORowID, l.ItemID, i.ItemName1
-     ORDER BY l.MachineID, l.ItemID;
+    -- The department's daily report lines of the day (and shift): each machine's production order line, with the production
+    -- and sales order numbers that the label-issuing screen loads its lines by.
+    SELECT w.MachineID, IFNULL(m.OrderID, '') AS MOID, IFNULL(so.OrderID, '') AS SOID,
+           IFNULL(f.FItemID, SUBSTRING_INDEX(w.ViewI3ID, '|', 1)) AS FItemID, IFNULL(i.ItemName1, '') AS ItemName1,
+           w.RollCount, w.QtyUM1IV AS QtyUM1, w.QtyUM2IV AS QtyUM2, w.QtyUM3IV AS QtyUM3
+      FROM YP_tblDailyList d JOIN YP_tblDailyWork w ON w.MRowID = d.MRowID
+      LEFT JOIN MM_tblOrderF f ON f.RowID = w.MOfRowID
+      LEFT JOIN MM_tblOrder m ON m.MRowID = f.MRowID
+      LEFT JOIN SM_tblOrder so ON so.MRowID = f.SOMRowID
+      LEFT JOIN CL_tblItemList i ON i.ItemID = IFNULL(f.FItemID, SUBSTRING_INDEX(w.ViewI3ID, '|', 1))
+     WHERE d.DepartID = DepartID AND d.WorkDate = WorkDate AND (IFNULL(ShiftSub, '') = '' OR w.ShiftSub = ShiftSub)
+     ORDER BY w.MachineID, w.RowID;
 END //
 
 -- The labels of the Excel sheet that AP_ImportExcel saved as z<OutputName>_SS_tmpIdentity.
