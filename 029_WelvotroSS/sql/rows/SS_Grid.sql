@@ -1,11 +1,12 @@
 -- Start-up rows: the grid layouts (AP_tblGridList, AP_tblGridColu) of the scale screen that the entry screens' F12 opens
 -- (SS_frmScaleItem, menu id SBS): the items found to weigh (SBSI) and the session's weighings (SBSS); the packing list's packages (PKL1);
--- the label-issuing screen's order lines (SS_frmIdentityWget, menu id SSW: SSWI).
+-- the label-issuing screen's order lines and the labels issued in its session (SS_frmIdentityWget, menu id SSW: SSWI, SSWS).
 INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly) VALUES
 ('SBSI', 'Cân: mặt hàng', 1),
 ('SBSS', 'Cân: các lần cân', 1),
 ('PKL1', 'Packing list: kiện trên pallet', 0),
-('SSWI', 'Tem: dòng đơn/lệnh', 1);
+('SSWI', 'Tem: dòng đơn/lệnh', 1),
+('SSWS', 'Tem: các tem đã in', 1);
 
 INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex, IsVisible, IsSum) VALUES
 ('SSWI', 'BranchID', 'BranchID', N'Đơn vị', 60, 4, 0, '', 1, 0, 0),
@@ -16,6 +17,16 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('SSWI', 'UMID1', 'UMID1', N'ĐVT 1', 50, 4, 0, '', 6, 1, 0),
 ('SSWI', 'QtyUM1MX', 'QtyUM1MX', N'SL đặt', 90, 2, 0, 'N2', 7, 1, 0),
 ('SSWI', 'QtyUM1SS', 'QtyUM1SS', N'SL đã in tem', 90, 2, 0, 'N2', 8, 1, 0),
+('SSWS', 'IdentityID', 'IdentityID', N'Mã tem', 110, 4, 0, '', 1, 1, 0),
+('SSWS', 'RdRowID', 'RdRowID', N'Dòng', 100, 4, 0, '', 2, 0, 0),
+('SSWS', 'ItemID', 'ItemID', N'Mã hàng', 100, 4, 0, '', 3, 1, 0),
+('SSWS', 'ItemName1', 'ItemName1', N'Tên hàng', 200, 4, 0, '', 4, 1, 0),
+('SSWS', 'StoreID', 'StoreID', N'Kho', 70, 4, 0, '', 5, 1, 0),
+('SSWS', 'KgGross', 'KgGross', N'Kg cân', 80, 2, 0, 'N2', 6, 1, 0),
+('SSWS', 'KgNet', 'KgNet', N'Kg tịnh', 80, 2, 0, 'N2', 7, 1, 0),
+('SSWS', 'QtyUM1', 'QtyUM1', N'SL 1', 80, 2, 0, 'N2', 8, 1, 0),
+('SSWS', 'QtyUM2', 'QtyUM2', N'SL 2', 80, 2, 0, 'N2', 9, 1, 0),
+('SSWS', 'QtyUM3', 'QtyUM3', N'SL 3', 80, 2, 0, 'N2', 10, 1, 0),
 ('SBSI', 'BranchID', 'BranchID', N'Đơn vị', 60, 4, 0, '', 1, 0, 0),
 ('SBSI', 'ItemID', 'ItemID', N'Mã hàng', 100, 4, 0, '', 2, 1, 0),
 ('SBSI', 'ItemName1', 'ItemName1', N'Tên hàng', 240, 4, 0, '', 3, 1, 0),
