@@ -16,14 +16,31 @@ Public Class SSTests
         End With
     End Sub
 
-    ' The containers (SSCN) and the truck scale tickets (YPVW) open from their menus with no error.
+    ' The containers (SSCN, from YP's menu): a container added and saved is listed when the screen opens again; a second one of
+    ' the same number is refused.
     <Fact>
-    Public Sub ScreensOpenFromTheirMenus()
-        For Each code In {"SSCN", "YPVW"}
-            Dim screen = Session.Open(code)
-            Assert.True(screen.Visible, code)
-            screen.Close()
+    Public Sub ContainerIsSavedAndListed()
+        Exec("DELETE FROM SS_tblContList WHERE ContNo = 'T9SSCONT'")
+        For Each again In {False, True}
+            Dim screen = Session.Open("SSCN")
+            Try
+                Session.Press(screen, "btnAdd")
+                Session.Enter(screen, "txtContNo", "T9SSCONT")
+                Session.Enter(screen, "txtContType", "40HC")
+                Session.Press(screen, "btnSave")
+                Assert.Equal(again, Session.Find(Of Button)(screen, "btnSave").Enabled)   ' refused: still adding
+            Finally
+                screen.Close()
+            End Try
         Next
+        Assert.Equal(1, Table("SELECT ContType FROM SS_tblContList WHERE ContNo = 'T9SSCONT' AND ContType = '40HC'").Rows.Count)
+        Dim reopened = Session.Open("SSCN")
+        Try
+            Dim list = Session.Find(Of GridView)(reopened, "dgvList")
+            Assert.Single(Enumerable.Range(0, list.RowCount).Where(Function(r) "T9SSCONT".Equals(list.GetRowCellValue(r, "ContNo"))))
+        Finally
+            reopened.Close()
+        End Try
     End Sub
 
     ' A label weighed as the Excel screen saves it takes the day's next number; weighed again (Rget) it comes back with its
@@ -93,13 +110,16 @@ Public Class SSTests
         End Try
     End Sub
 
-    ' The label-issuing screen as an entry screen's F10 opens it (OF): the item picked among the entry's, weighed on the scale
-    ' less its packing, is issued as a label of the entry (Add: saved, and the screen ready for the next), listed among the
+    ' The label-issuing screen as an entry screen's F10 opens it (OF): the production order typed lists its finished lines, and
+    ' the line picked, weighed on the scale less its packing, is issued as a label of that line and its sales order (Add: saved, and the screen ready for the next), listed among the
     ' session's scans and counted for the opener to take.
     <Fact>
     Public Sub LabelIsWeighedAndIssued()
         Store()
-        Exec("DELETE FROM SS_tblIdentityList WHERE RdRowID = 'T9SSE1'")
+        Exec("DELETE FROM SS_tblIdentityList WHERE RdRowID = 'T9SSF1'")
+        Exec("INSERT IGNORE INTO MM_tblOrder (MRowID, OrderID, BranchID) VALUES ('T9SSM', 'T9SSE1', '" & JS_BranchID & "')")
+        Exec("INSERT IGNORE INTO MM_tblOrderF (RowID, MRowID, SOMRowID, StoreID, FItemID, QtyUM1, IsScrap) VALUES " &
+             "('T9SSF1', 'T9SSM', 'T9SSO', 'T9SSK', 'T9SSW', 100, 0), ('T9SSF2', 'T9SSM', 'T9SSO', 'T9SSK', 'T9SSW', 5, 1)")
         Dim issue As New SS_frmIdentityWget With {.TransIV = "OF", .BranchID = JS_BranchID, .ObjectID1 = "", .ObjectID2 = "", .StageID = "",
                                                  .SessionID = "T9SSG", .MenuAllow = New JS_MenuAllow With {.MenuID = "OF"}}
         Dim listed As Object = Nothing
@@ -116,14 +136,46 @@ Public Class SSTests
                                          Session.Enter(f, "txtEntryID", "T9SSE1")
                                          KeyPress(Session.Find(Of Control)(f, "txtEntryID"), Keys.Enter)
                                          Dim items = Session.Find(Of GridView)(f, "dgvItem")
-                                         items.FocusedRowHandle = Enumerable.Range(0, items.RowCount).Single(Function(r) "T9SSW".Equals(items.GetRowCellValue(r, "ItemID")))
-                                         Click(items, items.FocusedRowHandle, "ItemID", 1)
+                                         Assert.Equal({"T9SSF1"}, Enumerable.Range(0, items.RowCount).Select(Function(r) CStr(items.GetRowCellValue(r, "RdRowID"))))
+                                         items.FocusedRowHandle = 0
+                                         Click(items, 0, "ItemID", 1)
                                      End Sub)
         Assert.Equal(1, issue.ScanCount)
-        Dim label = Table("SELECT IdentityID, TransID, ItemID, StoreID, KgNet, QtyUM1, QtyUM2, QtyUM3 FROM SS_tblIdentityList WHERE RdRowID = 'T9SSE1'")
+        Dim label = Table("SELECT IdentityID, TransID, SORowID, ItemID, StoreID, KgNet, QtyUM1, QtyUM2, QtyUM3 FROM SS_tblIdentityList WHERE RdRowID = 'T9SSF1'")
         Assert.Equal(1, label.Rows.Count)
-        Assert.Equal({CStr(listed), "OF", "T9SSW", "T9SSK", "25", "25", "50", "50"},
+        Assert.Equal({CStr(listed), "OF", "T9SSO", "T9SSW", "T9SSK", "25", "25", "50", "50"},
                      label.Rows(0).ItemArray.Select(Function(v) If(TypeOf v Is Decimal, CDec(v).ToString("0.##"), CStr(v))))
+        ' The order's lines count their labels (what the line's cap checks); the scrap line is listed only for a scrap setup.
+        For Each scrap In {False, True}
+            Dim lines As New SS_clsIdentityList With {.TransIV = "OF", .OrderID = "", .EntryID = "T9SSE1", .IsScrap = scrap}
+            lines.Wget()
+            Assert.Equal(If(scrap, "T9SSF2 5 0", "T9SSF1 100 25"), String.Join(" ", lines.ListData.Rows.Cast(Of DataRow).Select(
+                Function(r) r!RdRowID & " " & CDec(r!QtyUM1MX).ToString("0.##") & " " & CDec(r!QtyUM1SS).ToString("0.##"))))
+        Next
+    End Sub
+
+    ' The daily list that the label-issuing screen's btnDaily opens: the department's daily report lines of the day and shift,
+    ' each picked (double click) with its machine, item, and the production and sales order numbers the labels load by.
+    <Fact>
+    Public Sub DailyListPicksTheMachinesOrderLine()
+        Exec("INSERT IGNORE INTO MM_tblOrder (MRowID, OrderID, BranchID) VALUES ('T9SSM', 'T9SSE1', '" & JS_BranchID & "')")
+        Exec("INSERT IGNORE INTO MM_tblOrderF (RowID, MRowID, SOMRowID, StoreID, FItemID, QtyUM1) VALUES ('T9SSF1', 'T9SSM', 'T9SSO', 'T9SSK', 'T9SSW', 100)")
+        Exec("INSERT IGNORE INTO SM_tblOrder (MRowID, OrderID, BranchID) VALUES ('T9SSO', 'T9SSSO', '" & JS_BranchID & "')")
+        Exec("DELETE FROM YP_tblDailyWork WHERE MRowID = 'T9SSDL'")
+        Exec("DELETE FROM YP_tblDailyList WHERE MRowID = 'T9SSDL'")
+        Exec("INSERT INTO YP_tblDailyList (MRowID, TransID, DepartID, WorkDate, ShiftCode) VALUES ('T9SSDL', 'YPW', 'T9SSD', CURDATE(), '1N')")
+        Exec("INSERT INTO YP_tblDailyWork (RowID, MRowID, ShiftSub, MachineID, ViewI3ID, MOfRowID) VALUES " &
+             "('T9SSDW1', 'T9SSDL', '1N1', 'T9SSMC', 'T9SSW||', 'T9SSF1'), ('T9SSDW2', 'T9SSDL', '2N1', 'T9SSMC2', 'T9SSW||', 'T9SSF1')")
+        Dim daily As New SS_frmDailyList With {.DepartID = "T9SSD", .WorkDate = Today, .ShiftSub = "1N1", .MenuAllow = New JS_MenuAllow With {.MenuID = "SSWD"}}
+        daily.Show()
+        Try
+            Dim lines = Session.Find(Of GridView)(daily, "dgvList")
+            Assert.Equal(1, lines.RowCount)
+            Click(lines, 0, "MachineID")
+            Assert.Equal({"T9SSMC", "T9SSE1", "T9SSSO", "T9SSW"}, {daily.MachineID, daily.MOID, daily.SOID, daily.ItemID})
+        Finally
+            daily.Close()
+        End Try
     End Sub
 
     ' The weigh-again screen as an entry screen's F11 opens it (IE): the label scanned comes back with its item, store and
@@ -152,6 +204,45 @@ Public Class SSTests
         Assert.Equal(1, scanned.Rows.Count)
         Assert.Equal({label.IdentityID, "T9SSK", "24", "24", "48", "48"},
                      scanned.Rows(0).ItemArray.Select(Function(v) If(TypeOf v Is Decimal, CDec(v).ToString("0.##"), CStr(v))))
+    End Sub
+
+    ' The truck scale (YPVW): a truck checked in (btnCheckin) is weighed on the scale and saved as a ticket of the day, which
+    ' the screen lists; the same truck can't check in again while it is in, and checks out (its ticket scanned) weighed again.
+    <Fact>
+    Public Sub TruckIsWeighedInAndOut()
+        Exec("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, IsCustomer) VALUES ('T9SSC', 'Khách cân thử', 1)")
+        Exec("INSERT IGNORE INTO CL_tblTruckList (TruckID, TruckName1, ObjectID, RegisterNo, Driver) VALUES ('T9SST', 'Xe cân thử', 'T9SSC', '51C-T9', 'Tài xế thử')")
+        JS_dtObject = Nothing   ' the objects again, with the customer added
+        Exec("DELETE FROM SS_tblWeighing WHERE DevTruckID = 'T9SST'")
+        Dim screen = Session.Open("YPVW")
+        Try
+            For Each again In {False, True}
+                Weigh(Of SS_frmWeighing1)(15200D, Sub() Session.Press(screen, "btnCheckin"),
+                                          Sub(f)
+                                              Session.Enter(f, "optDevCode", "Nhập hàng")
+                                              Session.Enter(f, "slkTruckID", "T9SST")
+                                              Session.Press(f, "btnSave")
+                                          End Sub, gross:="nudSerial")
+                Dim tickets = Table("SELECT DevCode, ObjectID, RegisterNo, Driver, Weight1, Weight2 FROM SS_tblWeighing WHERE DevTruckID = 'T9SST'")
+                Assert.Equal(1, tickets.Rows.Count)
+                Assert.Equal({"Nhập hàng", "T9SSC", "51C-T9", "Tài xế thử", "15200", "0"},
+                             tickets.Rows(0).ItemArray.Select(Function(v) If(TypeOf v Is Decimal, CDec(v).ToString("0.##"), CStr(v))))
+            Next
+            Dim list = Session.Find(Of GridView)(screen, "dgbList")
+            Assert.Single(Enumerable.Range(0, list.RowCount).Where(Function(r) "T9SST".Equals(list.GetRowCellValue(r, "DevTruckID"))))
+            ' Out (its ticket scanned): with no stock note on the ticket, a truck 100 kg heavier is kept in; 20 kg is let out.
+            Dim ticket = CStr(Table("SELECT mRowID FROM SS_tblWeighing WHERE DevTruckID = 'T9SST'").Rows(0)(0))
+            For Each weight In {15300D, 15220D}
+                Weigh(Of SS_frmWeighing2)(weight, Sub()
+                                                      Session.Enter(screen, "txtScanID", ticket)
+                                                      KeyPress(Session.Find(Of Control)(screen, "txtScanID"), Keys.Enter)
+                                                  End Sub,
+                                          Sub(f) Session.Press(f, "btnSave"), gross:="nudSerial")
+                Assert.Equal(If(weight = 15220D, 15220D, 0D), CDec(Table("SELECT Weight2 FROM SS_tblWeighing WHERE DevTruckID = 'T9SST'").Rows(0)(0)))
+            Next
+        Finally
+            screen.Close()
+        End Try
     End Sub
 
     ''' <summary>Store T9SSK of the branch, and item T9SSW (KG, M, M; 1 kg = 2 m), in the lists the screens read.</summary>
@@ -325,7 +416,8 @@ Public Class SSTests
     ' reached the screen's gross box, scan (if any) scans a label on it, and once the weight is there (again), work weighs on it.
     ' The screen is closed whatever happens, and any other modal window (a port that doesn't open is told in a message) is
     ' answered.
-    Private Shared Sub Weigh(Of T As Form)(weight As Decimal, open As Action, work As Action(Of T), Optional scan As Action(Of T) = Nothing)
+    Private Shared Sub Weigh(Of T As Form)(weight As Decimal, open As Action, work As Action(Of T), Optional scan As Action(Of T) = Nothing,
+                                           Optional gross As String = "nudKgGross")
         Dim link = IO.Path.Combine(IO.Path.GetTempPath(), "welvotro-scale-test")
         Dim exe = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(SSTests).Assembly.Location), "ScaleService.exe")
         Dim scale = Process.Start(New ProcessStartInfo("mono", """" & exe & """ """ & link & """ " & weight.ToString(Globalization.CultureInfo.InvariantCulture)) With {
@@ -341,7 +433,7 @@ Public Class SSTests
                 If f Is Nothing OrElse weighed Then Exit Sub
                 If until = Nothing Then until = Now.AddSeconds(20)   ' the weight must come within 20 s of the screen's showing
                 Try
-                    If Session.Find(Of JS_CalcEdit)(f, "nudKgGross").Value <> weight Then
+                    If Session.Find(Of JS_CalcEdit)(f, gross).Value <> weight Then
                         If Now < until Then Exit Sub
                         Throw New TimeoutException("no weight from the scale")
                     End If
