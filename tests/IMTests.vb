@@ -379,13 +379,13 @@ Public Class IMTests
     <Fact>
     Public Sub Plan_EnteredOnItsScreenWithoutASearch_ComesBackOnReopen()
         Clear()
-        Exec("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, IsDepartment, IsEmployee) VALUES ('T9MD', 'Phòng thử', 1, 1)")
+        Exec("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, IsDepartment, IsEmployee) VALUES ('T9IMD', 'Phòng thử', 1, 1)")
         Dim screen = Session.Open("IP")
         Session.Press(screen, "btnAdd")
         Session.Enter(screen, "txtMemo1", "Kế hoạch thử")
         Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
         If lines.RowCount = 0 Then CType(screen, IM_frmMaster).ItemNew()
-        For Each cell In {("ItemID", CObj(Item)), ("DepartID", "T9MD"), ("StaffID", "T9MD"), ("DevDate", CObj(Today.AddDays(3))), ("QtyUM1", CObj(5D))}
+        For Each cell In {("ItemID", CObj(Item)), ("DepartID", "T9IMD"), ("StaffID", "T9IMD"), ("DevDate", CObj(Today.AddDays(3))), ("QtyUM1", CObj(5D))}
             lines.SetRowCellValue(0, cell.Item1, cell.Item2)
         Next
         Using Session.Answer(DialogResult.Cancel)
