@@ -240,6 +240,31 @@ Public Class SSTests
                                           Sub(f) Session.Press(f, "btnSave"), gross:="nudSerial")
                 Assert.Equal(If(weight = 15220D, 15220D, 0D), CDec(Table("SELECT Weight2 FROM SS_tblWeighing WHERE DevTruckID = 'T9SST'").Rows(0)(0)))
             Next
+            ' Its loaders (grbList's Emp button): the worker picked is saved on the ticket by his row and shown again on reopening.
+            Exec("INSERT IGNORE INTO HR_tblEmpList (EmpRowID, EmpID, EmpName) VALUES ('T9SER1', 'T9SE1', 'Công nhân cân thử')")
+            Call New CL.HR_slkEmp2List().DataGet()
+            Dim group = Session.Find(Of DevExpress.XtraEditors.GroupControl)(screen, "grbList")
+            Dim shown As String = Nothing
+            For Each pick In {"T9SE1", ""}
+                Session.Press(Session.Find(Of JS_FindBar)(screen, "JS_FindBar1"), "btnFind")   ' the tickets read again
+                Dim timer As New Timer With {.Interval = 100}
+                AddHandler timer.Tick, Sub()
+                                           Dim f = Application.OpenForms.OfType(Of SS_frmWeighingEmp).FirstOrDefault(Function(o) o.Visible)
+                                           If f Is Nothing Then Exit Sub
+                                           timer.Stop()
+                                           shown = Session.Find(Of Control)(f, "txtEmp1Name").Text
+                                           Try
+                                               If pick <> "" Then Session.Enter(f, "slkEmp1ID", pick) : Session.Press(f, "btnSave")
+                                           Finally
+                                               If f.DialogResult = DialogResult.None Then f.DialogResult = DialogResult.Cancel
+                                           End Try
+                                       End Sub
+                timer.Start()
+                group.PerformCustomButtonClick(group.CustomHeaderButtons.Cast(Of DevExpress.XtraEditors.ButtonPanel.IBaseButton).First(Function(b) "Emp".Equals(b.Properties.Tag)))
+                timer.Dispose()
+            Next
+            Assert.Equal("T9SER1", CStr(Table("SELECT EmpRow1ID FROM SS_tblWeighing WHERE DevTruckID = 'T9SST'").Rows(0)(0)))
+            Assert.Equal("Công nhân cân thử", shown)
         Finally
             screen.Close()
         End Try

@@ -47,9 +47,13 @@ BEGIN
     SET @SS_sql = CONCAT('SELECT * FROM (SELECT w.mRowID, w.BranchID, w.DevCode, w.DevTruckID, w.DevShipNo, w.DevDate, w.DevDate1, w.DevDate2, ',
                          'w.Weight1, w.Weight2, ABS(w.Weight1 - w.Weight2) * (w.Weight2 <> 0) AS Weight, w.Remark, w.ObjectID, IFNULL(o.ObjectName1, '''') AS ObjectName1, ',
                          'w.TruckName1, w.Driver, w.RegisterNo, w.IsScale, w.MergeID, w.EmpRow1ID, w.EmpRow2ID, w.EmpRow3ID, w.EmpRow4ID, w.EmpRow5ID, w.EmpRow6ID, ',
-                         'w.EmpRow1ID AS Emp1ID, w.EmpRow2ID AS Emp2ID, w.EmpRow3ID AS Emp3ID, w.EmpRow4ID AS Emp4ID, w.EmpRow5ID AS Emp5ID, w.EmpRow6ID AS Emp6ID, ',
+                         'IFNULL(e1.EmpID, '''') AS Emp1ID, IFNULL(e2.EmpID, '''') AS Emp2ID, IFNULL(e3.EmpID, '''') AS Emp3ID, ',
+                         'IFNULL(e4.EmpID, '''') AS Emp4ID, IFNULL(e5.EmpID, '''') AS Emp5ID, IFNULL(e6.EmpID, '''') AS Emp6ID, ',
                          'w.CreatorID, w.CreatedDate, w.EditorID, w.EditedDate ',
-                         'FROM SS_tblWeighing w LEFT JOIN CL_tblObjectList o ON o.ObjectID = w.ObjectID) W ', IFNULL(`Where`, ''), ' ORDER BY W.DevDate1 DESC');
+                         'FROM SS_tblWeighing w LEFT JOIN CL_tblObjectList o ON o.ObjectID = w.ObjectID ',
+                         'LEFT JOIN HR_tblEmpList e1 ON e1.EmpRowID = w.EmpRow1ID LEFT JOIN HR_tblEmpList e2 ON e2.EmpRowID = w.EmpRow2ID ',
+                         'LEFT JOIN HR_tblEmpList e3 ON e3.EmpRowID = w.EmpRow3ID LEFT JOIN HR_tblEmpList e4 ON e4.EmpRowID = w.EmpRow4ID ',
+                         'LEFT JOIN HR_tblEmpList e5 ON e5.EmpRowID = w.EmpRow5ID LEFT JOIN HR_tblEmpList e6 ON e6.EmpRowID = w.EmpRow6ID) W ', IFNULL(`Where`, ''), ' ORDER BY W.DevDate1 DESC');
     PREPARE SS_stmt FROM @SS_sql;
     EXECUTE SS_stmt;
     DEALLOCATE PREPARE SS_stmt;
