@@ -1,12 +1,14 @@
 -- Start-up rows: the grid layouts (AP_tblGridList, AP_tblGridColu) of the scale screen that the entry screens' F12 opens
 -- (SS_frmScaleItem, menu id SBS): the items found to weigh (SBSI) and the session's weighings (SBSS); the packing list's packages (PKL1);
--- the label-issuing screen's order lines and the labels issued in its session (SS_frmIdentityWget, menu id SSW: SSWI, SSWS).
+-- the label-issuing screen's order lines and the labels issued in its session (SS_frmIdentityWget, menu id SSW: SSWI, SSWS)
+-- and the daily list it opens (SS_frmDailyList, SSWD).
 INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly) VALUES
 ('SBSI', 'Cân: mặt hàng', 1),
 ('SBSS', 'Cân: các lần cân', 1),
 ('PKL1', 'Packing list: kiện trên pallet', 0),
 ('SSWI', 'Tem: dòng đơn/lệnh', 1),
-('SSWS', 'Tem: các tem đã in', 1);
+('SSWS', 'Tem: các tem đã in', 1),
+('SSWD', 'Tem: báo cáo ngày', 1);
 
 INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex, IsVisible, IsSum) VALUES
 ('SSWI', 'BranchID', 'BranchID', N'Đơn vị', 60, 4, 0, '', 1, 0, 0),
@@ -27,6 +29,15 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('SSWS', 'QtyUM1', 'QtyUM1', N'SL 1', 80, 2, 0, 'N2', 8, 1, 0),
 ('SSWS', 'QtyUM2', 'QtyUM2', N'SL 2', 80, 2, 0, 'N2', 9, 1, 0),
 ('SSWS', 'QtyUM3', 'QtyUM3', N'SL 3', 80, 2, 0, 'N2', 10, 1, 0),
+('SSWD', 'MachineID', 'MachineID', N'Máy', 80, 4, 0, '', 1, 1, 0),
+('SSWD', 'MOID', 'MOID', N'Lệnh SX', 100, 4, 0, '', 2, 1, 0),
+('SSWD', 'SOID', 'SOID', N'Đơn hàng', 100, 4, 0, '', 3, 1, 0),
+('SSWD', 'FItemID', 'FItemID', N'Mã hàng', 100, 4, 0, '', 4, 1, 0),
+('SSWD', 'ItemName1', 'ItemName1', N'Tên hàng', 220, 4, 0, '', 5, 1, 0),
+('SSWD', 'RollCount', 'RollCount', N'Số cuộn', 60, 2, 0, 'N0', 6, 1, 1),
+('SSWD', 'QtyUM1', 'QtyUM1', N'SL 1', 80, 2, 0, 'N2', 7, 1, 1),
+('SSWD', 'QtyUM2', 'QtyUM2', N'SL 2', 80, 2, 0, 'N2', 8, 1, 1),
+('SSWD', 'QtyUM3', 'QtyUM3', N'SL 3', 80, 2, 0, 'N2', 9, 1, 1),
 ('SBSI', 'BranchID', 'BranchID', N'Đơn vị', 60, 4, 0, '', 1, 0, 0),
 ('SBSI', 'ItemID', 'ItemID', N'Mã hàng', 100, 4, 0, '', 2, 1, 0),
 ('SBSI', 'ItemName1', 'ItemName1', N'Tên hàng', 240, 4, 0, '', 3, 1, 0),
