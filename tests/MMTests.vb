@@ -718,4 +718,26 @@ Public Class MMTests
         m.Mode1Load()
         Assert.Equal(40D, CDec(m.ModData.Rows.Cast(Of DataRow).Single(Function(r) CStr(r("ModelID")) = "T38MD")("PlanQty")))
     End Sub
+    ' An order picked for print as "Lệnh sản xuất (2)": its print class runs MM_prtOrder, which keeps the product with what the
+    ' receipts made of it so far and the order's material, each row with its order's number.
+    <Fact>
+    Public Sub OrderPrint_KeepsTheProductWithItsProgressAndTheMaterial()
+        For Each q In {"DELETE FROM MM_tblOrder WHERE MRowID = 'T5AO'", "DELETE FROM MM_tblOrderF WHERE MRowID = 'T5AO'",
+                         "DELETE FROM MM_tblOrderM WHERE MRowID = 'T5AO'", "DELETE FROM MM_tblProductF WHERE MOMRowID = 'T5AO'",
+                         "DELETE FROM CZ_tblSelectedList WHERE SessionID = 'T5APRT'",
+                         "INSERT INTO MM_tblOrder (MRowID, OrderID, OrderDate) VALUES ('T5AO', 'T5AMO1', CURDATE())",
+                         "INSERT INTO MM_tblOrderF (RowID, MRowID, FItemID, QtyUM1, iRow) VALUES ('T5AOF', 'T5AO', 'T5AP', 10, 1)",
+                         "INSERT INTO MM_tblOrderM (RowID, MRowID, MItemID, QtyUM1, iRow) VALUES ('T5AOM', 'T5AO', 'T5AM', 25, 1)",
+                         "INSERT INTO MM_tblProductF (RowID, MRowID, MOMRowID, FItemID, QtyUM1) VALUES ('T5AF', 'T5AR', 'T5AO', 'T5AP', 4)",
+                         "INSERT INTO CZ_tblSelectedList (SessionID, MRowID) VALUES ('T5APRT', 'T5AO')"}
+            Exec(q)
+        Next
+        Dim prt As New Welvotro.MM.MM_prtVoucherMO
+        prt.ParaFR.SessionID = "T5APRT"
+        CType(Member(prt, "JS_RadioGroup1"), Control).GetType().GetProperty("EditValue").SetValue(Member(prt, "JS_RadioGroup1"), "MO2")
+        Assert.True(CBool(prt.GetType().GetMethod("RunSP", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(prt, Nothing)))
+        Assert.Equal({"T5AMO1 T5AP 10 4 6"}, Rows("SELECT CONCAT(OrderID, ' ', FItemID, ' ', ROUND(QtyUM1), ' ', ROUND(QtyDone), ' ', ROUND(QtyLeft)) FROM `z" & JS_OutputName & "_MM_tmpPrtOrder`"))
+        Assert.Equal({"T5AMO1 T5AM 25"}, Rows("SELECT CONCAT(OrderID, ' ', MItemID, ' ', ROUND(QtyUM1)) FROM `z" & JS_OutputName & "_MM_tmpPrtOrderM`"))
+        prt.Dispose()
+    End Sub
 End Class
