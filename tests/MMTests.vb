@@ -718,4 +718,27 @@ Public Class MMTests
         m.Mode1Load()
         Assert.Equal(40D, CDec(m.ModData.Rows.Cast(Of DataRow).Single(Function(r) CStr(r("ModelID")) = "T38MD")("PlanQty")))
     End Sub
+    ' MN's tree print (MN2) as MM_prtVoucherMN runs it: a sub-assembly whose version has a norm of its own opens into its material,
+    ' each quantity carried down with its loss, for the quantity asked.
+    <Fact>
+    Public Sub NormPrint_TreeOpensASubAssemblysNormForTheQuantity()
+        Exec("DELETE FROM MM_tblNormM WHERE MRowID IN ('T5BN1', 'T5BN2')")
+        Exec("REPLACE INTO MM_tblNorm (MRowID, FItemID, VerID) VALUES ('T5BN1', 'T5BP', ''), ('T5BN2', 'T5BS', 'V1')")
+        Exec("INSERT INTO MM_tblNormM (RowID, MRowID, MItemID, MVerID, LossPer, QtyUM1, CostUM1, iRow) VALUES " &
+             "('T5BR1', 'T5BN1', 'T5BS', 'V1', 50, 2, 0, 1), ('T5BR2', 'T5BN2', 'T5BM', '', 0, 3, 10, 1)")
+        Exec("REPLACE INTO CZ_tblSelectedList (SessionID, MRowID) VALUES ('T5BSES', 'T5BN1')")
+        With JS_SVR
+            .SqlCmdType = CommandType.StoredProcedure
+            .SqlText = "MM_prtNorm2"
+            .SqlParaClear()
+            .SqlParaAdd("@SessionID", "T5BSES")
+            .SqlParaAdd("@QtyUM1", 4D)
+            .SqlParaAdd("@IsCost", True)
+            .SqlParaAdd("@OutputName", JS_OutputName)
+            Assert.True(.ExecNonQuery())
+        End With
+        Assert.Equal({"1|T5BS|12.00|0.00", "2|T5BM|36.00|360.00"},
+                     Rows("SELECT t.iLevel, t.MItemID, ROUND(t.Qty, 2), ROUND(t.CostAmt, 2) FROM z" & JS_OutputName & "_MM_tmpNorm2 t ORDER BY t.SortKey"))
+        Exec("DELETE FROM CZ_tblSelectedList WHERE SessionID = 'T5BSES'")
+    End Sub
 End Class
