@@ -4,23 +4,13 @@
 
 DELIMITER //
 
-CREATE PROCEDURE MM_spPlanPrintKeep(IN OutputName VARCHAR(100), IN Name VARCHAR(50))
-BEGIN
-    SET @MM_tbl = CONCAT('`z', REPLACE(CONCAT(IFNULL(OutputName, ''), '_', Name), '`', '``'), '`');
-    SET @MM_sql = CONCAT('DROP TABLE IF EXISTS ', @MM_tbl);
-    PREPARE MM_stmt FROM @MM_sql; EXECUTE MM_stmt; DEALLOCATE PREPARE MM_stmt;
-    SET @MM_sql = CONCAT('CREATE TABLE ', @MM_tbl, ' AS SELECT * FROM MM_ttPlanPrint');
-    PREPARE MM_stmt FROM @MM_sql; EXECUTE MM_stmt; DEALLOCATE PREPARE MM_stmt;
-    DROP TEMPORARY TABLE IF EXISTS MM_ttPlanPrint;
-END //
-
 -- The plans with their product lines (iTree 0, MM_tblMasterR) and the detailed plan's item lines by level (MM_tblMasterPitem under
 -- its node MM_tblMasterP): the requirement, the stock set aside, the purchase, production and outsourcing quantities. IsCostPrice
 -- (MP2) adds each item's price on the plan's date from the price lists (WM_fnNormCost) and the requirement's amount.
 CREATE PROCEDURE MM_prtMaster(IN SessionID VARCHAR(20), IN IsCostPrice BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    DROP TEMPORARY TABLE IF EXISTS MM_ttPlanPrint;
-    CREATE TEMPORARY TABLE MM_ttPlanPrint AS
+    DROP TEMPORARY TABLE IF EXISTS MM_ttPrint;
+    CREATE TEMPORARY TABLE MM_ttPrint AS
     SELECT m.MRowID, m.MasterID, m.MasterDate, m.BranchID, m.Memo1, q.iTree, q.ItemID, IFNULL(i.ItemName1, '') AS ItemName1,
            IFNULL(i.UMID1, '') AS UMID1, q.ColorID, q.SizeID, q.VerID, q.QtyRQUM1, q.QtyBAUM1, q.QtyPRUM1, q.QtyMRUM1, q.QtyORUM1,
            q.DevDate, q.Remark1,
@@ -38,15 +28,15 @@ BEGIN
       LEFT JOIN CL_tblItemList i ON i.ItemID = q.ItemID
      WHERE q.ItemID <> ''
      ORDER BY m.MasterDate, m.MasterID, q.iTree, q.iRow;
-    CALL MM_spPlanPrintKeep(OutputName, 'MM_tmpMaster');
+    CALL MM_spPrintKeep(OutputName, 'MM_tmpMaster');
 END //
 
 -- The norms with their lines: materials (LineType M: quantity a unit, with its loss NormQty), scrap (S: its rate as LossPer) and
 -- process steps (J: the step's amount). IsCost adds the lines' stored prices and amounts; without it they print as 0.
 CREATE PROCEDURE MM_prtNorm1(IN SessionID VARCHAR(20), IN IsCost BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    DROP TEMPORARY TABLE IF EXISTS MM_ttPlanPrint;
-    CREATE TEMPORARY TABLE MM_ttPlanPrint AS
+    DROP TEMPORARY TABLE IF EXISTS MM_ttPrint;
+    CREATE TEMPORARY TABLE MM_ttPrint AS
     SELECT n.MRowID, n.FItemID, IFNULL(f.ItemName1, '') AS FItemName1, IFNULL(f.UMID1, '') AS FUMID1, n.FColorID, n.FSizeID, n.VerID,
            n.VerDate1, n.VerDate2, n.ScrapPer1, n.Memo1, n.iApp, q.LineType, q.MItemID, IFNULL(c.ItemName1, '') AS MItemName1,
            IFNULL(c.UMID1, '') AS UMID1, q.MColorID, q.MSizeID, q.MVerID, q.LossPer, q.QtyUM1, q.QtyUM2,
@@ -62,7 +52,7 @@ BEGIN
             SELECT 'J', j.MRowID, j.StepID, '', '', '', 0, 0, 0, 0, j.StepAmt, j.Remark1, j.iRow FROM MM_tblNormJ j) q ON q.MRowID = n.MRowID
       LEFT JOIN CL_tblItemList f ON f.ItemID = n.FItemID LEFT JOIN CL_tblItemList c ON c.ItemID = q.MItemID
      ORDER BY n.FItemID, n.FColorID, n.FSizeID, n.VerID, FIELD(q.LineType, 'M', 'S', 'J'), q.iRow;
-    CALL MM_spPlanPrintKeep(OutputName, 'MM_tmpNorm1');
+    CALL MM_spPrintKeep(OutputName, 'MM_tmpNorm1');
 END //
 
 -- The norms' tree for QtyUM1 products: every material down the levels (a material whose version MVerID names a norm of its own is
@@ -70,8 +60,8 @@ END //
 -- the lines' stored prices and Qty's amount.
 CREATE PROCEDURE MM_prtNorm2(IN SessionID VARCHAR(20), IN QtyUM1 DECIMAL(18,4), IN IsCost BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    DROP TEMPORARY TABLE IF EXISTS MM_ttPlanPrint;
-    CREATE TEMPORARY TABLE MM_ttPlanPrint AS
+    DROP TEMPORARY TABLE IF EXISTS MM_ttPrint;
+    CREATE TEMPORARY TABLE MM_ttPrint AS
     WITH RECURSIVE t AS (
         SELECT n.MRowID AS RootRowID, 1 AS iLevel, n.FItemID AS PItemID, m.MItemID, m.MColorID, m.MSizeID, m.MVerID, m.LossPer,
                CAST(m.QtyUM1 * (1 + m.LossPer / 100) AS DECIMAL(30,8)) AS QtyUnit,
@@ -93,7 +83,7 @@ BEGIN
       FROM t JOIN MM_tblNorm r ON r.MRowID = t.RootRowID
       LEFT JOIN CL_tblItemList f ON f.ItemID = r.FItemID LEFT JOIN CL_tblItemList c ON c.ItemID = t.MItemID
      ORDER BY r.FItemID, r.FColorID, r.FSizeID, r.VerID, t.SortKey;
-    CALL MM_spPlanPrintKeep(OutputName, 'MM_tmpNorm2');
+    CALL MM_spPrintKeep(OutputName, 'MM_tmpNorm2');
 END //
 
 DELIMITER ;
