@@ -566,4 +566,30 @@ Public Class SMTests
         Assert.Equal({"DynT7G21", "DynT7G22"}, list.Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName).Where(Function(n) n.StartsWith("Dyn")).ToArray())
         Assert.Equal({"8 4"}, list.Rows.Cast(Of DataRow).Select(Function(r) CDec(r("DynT7G21")).ToString("0.##") & " " & CDec(r("DynT7G22")).ToString("0.##")).ToArray())
     End Sub
+
+    ' The DM setup's rules bar selling to the customer: first a debt owed 10 days past due with iDenySM1 at 5, then, that rule off
+    ' (-1), a balance over the customer's limit with iDenySM2 set; the save checks (SM_Mod.IsDenySelling) then find it barred.
+    <Fact>
+    Public Sub Delivery_DenyBarsTheCustomerOverdueOrOverItsLimit()
+        Clear()
+        Exec("INSERT IGNORE INTO DM_tblDebtList (DebtID, DebtAcctID, DebtObjID, DebtDate, DueDate) VALUES ('T7SDEN', '131T7', '" & Customer & "', CURDATE() - INTERVAL 20 DAY, CURDATE() - INTERVAL 10 DAY)")
+        Exec("INSERT IGNORE INTO GA_tblEntryDetail (RowID, MRowID, DebtID, Debit) VALUES ('T7SDEN', 'T7SDEN', 'T7SDEN', 100)")
+        Dim barred = Rows("SELECT ObjectID FROM CL_tblObjectList WHERE IsDenySelling = 1")
+        Try
+            For Each rule In {"iDenySM1 = 5, iDenySM2 = 0", "iDenySM1 = -1, iDenySM2 = 1"}
+                Exec("UPDATE CL_tblObjectList SET IsDenySelling = 0 WHERE ObjectID = '" & Customer & "'")
+                Exec("REPLACE INTO DM_tblObjectLimit (ObjectID, DebtLimitAR) VALUES ('" & Customer & "', " & If(rule.EndsWith("1"), 50, 500) & ")")
+                Exec("UPDATE DM_tblSetup SET " & rule)
+                Assert.Null(Welvotro.SM.SM_Mod.IsDenySelling(Customer))
+                Call New Welvotro.SM.SM_clsDelivery().Object_Deny()
+                Assert.Equal(Customer, CStr(Welvotro.SM.SM_Mod.IsDenySelling(Customer)("ObjectID")))
+            Next
+        Finally
+            Exec("UPDATE DM_tblSetup SET iDenySM1 = -1, iDenySM2 = 0")
+            Exec("UPDATE CL_tblObjectList SET IsDenySelling = 0 WHERE ObjectID NOT IN ('" & String.Join("', '", barred) & "')")
+            Exec("DELETE FROM GA_tblEntryDetail WHERE RowID = 'T7SDEN'")
+            Exec("DELETE FROM DM_tblDebtList WHERE DebtID = 'T7SDEN'")
+            Exec("DELETE FROM DM_tblObjectLimit WHERE ObjectID = '" & Customer & "'")
+        End Try
+    End Sub
 End Class

@@ -3,7 +3,7 @@
 CREATE TABLE DM_tblSetup (
     IsDenyTerm  BOOLEAN      NOT NULL DEFAULT 0,
     iPrmDay     INT          NOT NULL DEFAULT 0,
-    iDenySM1    INT          NOT NULL DEFAULT 0,
+    iDenySM1    INT          NOT NULL DEFAULT -1,
     iDenySM2    INT          NOT NULL DEFAULT 0,
     CreatorID   VARCHAR(20)  NOT NULL DEFAULT '',
     CreatedDate DATETIME     NOT NULL DEFAULT CURRENT_TIMESTAMP
@@ -31,7 +31,7 @@ BEGIN
         DELETE s FROM DM_tblSetup s;
         DELETE a FROM DM_tblSetupAcct a;
         INSERT INTO DM_tblSetup (IsDenyTerm, iPrmDay, iDenySM1, iDenySM2, CreatorID)
-        VALUES (IFNULL(IsDenyTerm, 0), IFNULL(iPrmDay, 0), IFNULL(iDenySM1, 0), IFNULL(iDenySM2, 0), IFNULL(CreatorID, ''));
+        VALUES (IFNULL(IsDenyTerm, 0), IFNULL(iPrmDay, 0), IFNULL(iDenySM1, -1), IFNULL(iDenySM2, 0), IFNULL(CreatorID, ''));
     ELSE
         REPLACE INTO DM_tblSetupAcct (AccountID, iDueDebt) VALUES (DebtAcctID, IFNULL(iDueDebt, 0));
     END IF;

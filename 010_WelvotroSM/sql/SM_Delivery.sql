@@ -176,4 +176,23 @@ BEGIN
      WHERE c.MRowID = MRowID;
 END //
 
+-- Marks as denied selling (CL_tblObjectList.IsDenySelling, which SM_Mod.IsDenySelling reads) the customer ObjectID, or every one
+-- when it is blank, that the DM setup's rules catch: a receivable debt still owed more than iDenySM1 days past its due date
+-- (-1: rule not used), or, with iDenySM2 set, a receivable balance over its debt limit (DM_tblObjectLimit.DebtLimitAR, 0: none).
+CREATE PROCEDURE SM_spDelivery_Deny(IN ObjectID VARCHAR(50))
+BEGIN
+    DECLARE vDays INT DEFAULT IFNULL((SELECT MAX(s.iDenySM1) FROM DM_tblSetup s), -1);
+    DECLARE vLimit INT DEFAULT IFNULL((SELECT MAX(s.iDenySM2) FROM DM_tblSetup s), 0);
+    UPDATE CL_tblObjectList o
+      JOIN (SELECT b.DebtObjID, SUM(b.Bal) AS Bal, MAX(b.Bal > 0 AND b.AgedDay > vDays) AS IsOver
+              FROM (SELECT t.DebtID, t.DebtObjID, DATEDIFF(CURDATE(), IFNULL(t.DueDate, t.DebtDate)) AS AgedDay, SUM(d.Debit - d.Credit) AS Bal
+                      FROM DM_tblDebtList t JOIN GA_tblEntryDetail d ON d.DebtID = t.DebtID AND d.SessionID = '' AND d.MRowID <> ''
+                     WHERE LEFT(t.DebtAcctID, 1) <= '2' AND (IFNULL(ObjectID, '') = '' OR t.DebtObjID = ObjectID)
+                     GROUP BY t.DebtID, t.DebtObjID, t.DueDate, t.DebtDate) b
+             GROUP BY b.DebtObjID) r ON r.DebtObjID = o.ObjectID
+      LEFT JOIN DM_tblObjectLimit l ON l.ObjectID = o.ObjectID
+       SET o.IsDenySelling = 1
+     WHERE (vDays >= 0 AND r.IsOver = 1) OR (vLimit <> 0 AND IFNULL(l.DebtLimitAR, 0) > 0 AND r.Bal > l.DebtLimitAR);
+END //
+
 DELIMITER ;
