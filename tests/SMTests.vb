@@ -567,6 +567,33 @@ Public Class SMTests
         Assert.Equal({"8 4"}, list.Rows.Cast(Of DataRow).Select(Function(r) CDec(r("DynT7G21")).ToString("0.##") & " " & CDec(r("DynT7G22")).ToString("0.##")).ToArray())
     End Sub
 
+    ' The note's Weigh button links a truck ticket weighed in and out to the saved note, with the weight the user enters there.
+    <Fact>
+    Public Sub Delivery_WeighLinksTheTruckTicketToTheNote()
+        Clear()
+        Exec("REPLACE INTO SS_tblWeighing (mRowID, DevDate, DevDate1, Weight1, Weight2) VALUES ('T7SW', CURDATE(), NOW(), 1500, 500)")
+        Dim reopened = EnterNote("SI")
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   Dim f = Application.OpenForms.OfType(Of Welvotro.SS.SS_frmWeighingMap).FirstOrDefault()
+                                   If f Is Nothing Then Return
+                                   timer.Stop()
+                                   Try
+                                       Session.Enter(f, "txtScanID", "T7SW")
+                                       Session.Enter(f, "nudWeight3", 980D)
+                                       Session.Press(Session.Find(Of Control)(f, "JS_ActionBar1"), "btnSave")
+                                   Finally
+                                       f.Close()
+                                   End Try
+                               End Sub
+        Session.Find(Of DevExpress.XtraTab.XtraTabControl)(reopened, "tabEntry").SelectedTabPage = Session.Find(Of DevExpress.XtraTab.XtraTabPage)(reopened, "pageDev")
+        timer.Start()
+        Session.Press(reopened, "btnWeigh")
+        timer.Dispose()
+        Dim note = Session.Find(Of Control)(reopened, "txtMRowID").Text
+        Assert.Equal({"SI T7SW 980"}, Rows("SELECT CONCAT(TransGA, ' ', DWmRowID, ' ', ROUND(Weight3)) FROM SS_tblWeighingMap WHERE GAmRowID = '" & note & "'"))
+    End Sub
+
     ' The DM setup's rules bar selling to the customer: first a debt owed 10 days past due with iDenySM1 at 5, then, that rule off
     ' (-1), a balance over the customer's limit with iDenySM2 set; the save checks (SM_Mod.IsDenySelling) then find it barred.
     <Fact>

@@ -140,7 +140,7 @@ BEGIN
     DELETE m FROM SS_tblWeighingMap m WHERE m.GAmRowID = GAmRowID;
     IF IFNULL(DWmRowID, '') <> '' THEN
         INSERT INTO SS_tblWeighingMap (GAmRowID, TransGA, DWmRowID, Weight3, Remark3, CreatorID)
-        VALUES (GAmRowID, '', DWmRowID, IFNULL(Weight3, 0), IFNULL(Remark3, ''), IFNULL(LoginID, ''));
+        VALUES (GAmRowID, IFNULL(MenuID, ''), DWmRowID, IFNULL(Weight3, 0), IFNULL(Remark3, ''), IFNULL(LoginID, ''));
     END IF;
 END //
 
