@@ -583,7 +583,7 @@ Public Class SMTests
                                        Session.Enter(f, "nudWeight3", 980D)
                                        Session.Press(Session.Find(Of Control)(f, "JS_ActionBar1"), "btnSave")
                                    Finally
-                                       f.Close()
+                                       If f.DialogResult = DialogResult.None Then f.DialogResult = DialogResult.Cancel
                                    End Try
                                End Sub
         Session.Find(Of DevExpress.XtraTab.XtraTabControl)(reopened, "tabEntry").SelectedTabPage = Session.Find(Of DevExpress.XtraTab.XtraTabPage)(reopened, "pageDev")

@@ -66,6 +66,28 @@ Public Class SSTests
         Dim grid = Session.Find(Of GridView)(screen, "dgbList")
         Dim ids = Enumerable.Range(0, grid.RowCount).Select(Function(i) CStr(grid.GetRowCellValue(i, "IdentityID"))).ToList()
         Assert.Contains(first, ids)
+        ' Its list's Edit button opens the label's details: a store and mistakes entered are saved onto the label.
+        Exec("INSERT IGNORE INTO CL_tblStoreList (StoreID, StoreName1, BranchID, iStore) VALUES ('T9SSK', 'Kho nhãn thử', '" & JS_BranchID & "', 1)")
+        JS_dtStore = Nothing
+        grid.FocusedRowHandle = ids.IndexOf(first)
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   Dim f = Application.OpenForms.OfType(Of SS_frmIdentityEdit).FirstOrDefault(Function(o) o.Visible)
+                                   If f Is Nothing Then Return
+                                   timer.Stop()
+                                   Try
+                                       Session.Enter(f, "cmbStoreID", "T9SSK")
+                                       Session.Enter(f, "nudMistakes", 3D)
+                                       Session.Press(Session.Find(Of Control)(f, "JS_ActionBar1"), "btnSave")
+                                   Finally
+                                       If f.DialogResult = DialogResult.None Then f.DialogResult = DialogResult.Cancel
+                                   End Try
+                               End Sub
+        timer.Start()
+        Dim group = Session.Find(Of JS_GroupControl)(screen, "grbList")
+        group.PerformCustomButtonClick(group.CustomHeaderButtons(0))
+        timer.Dispose()
+        Assert.Equal("T9SSK 3", CStr(Table("SELECT CONCAT(StoreID, ' ', Mistakes) FROM SS_tblIdentityList WHERE IdentityID = '" & first & "'").Rows(0)(0)))
         screen.Close()
 
         again.Del()

@@ -62,7 +62,8 @@ CREATE TABLE SS_tmpIdentity (
 
 CREATE VIEW SS_vwIdentityList AS
 SELECT l.IdentityID, l.IdentityID AS MRowID, l.BranchID, l.TransID, l.ObjectID, IFNULL(o.ObjectName1, '') AS ObjectName1, l.SORowID, l.RdRowID,
-       l.MachineID, l.MachineID2, l.Emp1RowID, l.Emp2RowID, l.Emp3RowID, l.Emp4RowID, l.WorkDate, l.ShiftSub, l.StoreID,
+       l.MachineID, l.MachineID2, l.Emp1RowID, l.Emp2RowID, l.Emp3RowID, l.Emp4RowID, IFNULL(e1.EmpID, '') AS Emp1ID,
+       IFNULL(e2.EmpID, '') AS Emp2ID, IFNULL(e3.EmpID, '') AS Emp3ID, IFNULL(e4.EmpID, '') AS Emp4ID, l.WorkDate, l.ShiftSub, l.StoreID,
        IFNULL(s.StoreName1, '') AS StoreName1, IFNULL(s.iStore, 0) AS iStore, IFNULL(s.IsLocal, 0) AS IsLocal, l.LocalID, l.ViewI3ID,
        l.ItemID, IFNULL(i.ItemName1, '') AS ItemName1, IFNULL(i.UMID1, '') AS UMID1, IFNULL(i.UMID2, '') AS UMID2, IFNULL(i.UMID3, '') AS UMID3,
        IFNULL(i.IvmAcctID, '') AS IvmAcctID, IFNULL(i.IsAbc, 0) AS IsAbc, l.AbcID, l.Quantitative,
@@ -71,7 +72,11 @@ SELECT l.IdentityID, l.IdentityID AS MRowID, l.BranchID, l.TransID, l.ObjectID, 
   FROM SS_tblIdentityList l
   LEFT JOIN CL_tblItemList i ON i.ItemID = l.ItemID
   LEFT JOIN CL_tblStoreList s ON s.StoreID = l.StoreID
-  LEFT JOIN CL_tblObjectList o ON o.ObjectID = l.ObjectID;
+  LEFT JOIN CL_tblObjectList o ON o.ObjectID = l.ObjectID
+  LEFT JOIN HR_tblEmpList e1 ON e1.EmpRowID = l.Emp1RowID
+  LEFT JOIN HR_tblEmpList e2 ON e2.EmpRowID = l.Emp2RowID
+  LEFT JOIN HR_tblEmpList e3 ON e3.EmpRowID = l.Emp3RowID
+  LEFT JOIN HR_tblEmpList e4 ON e4.EmpRowID = l.Emp4RowID;
 
 DELIMITER //
 
