@@ -232,6 +232,50 @@ Public Class YPTests
         If failed IsNot Nothing Then Throw failed
     End Sub
 
+    ''' <summary>Opens the Tools flyout of the screen's detail tabs, as its header button does.</summary>
+    Private Shared Sub Tools(screen As Form)
+        Dim tabs = Session.Find(Of Control)(screen, "tabDetail")
+        tabs.Parent.Controls.OfType(Of FlowLayoutPanel).SelectMany(Function(p) p.Controls.OfType(Of Button)).
+            First(Function(b) CStr(CType(b.Tag, DevExpress.XtraEditors.Controls.EditorButton).Tag) = "Tool").PerformClick()
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>Picks the row of code id in a picker's list and accepts it.</summary>
+    Private Shared Sub Pick(f As Welvotro.AP.AP_frmPrintList, id As String)
+        Session.Find(Of JS_FindBar)(f, "JS_FindBar1").Find()
+        Dim list = Session.Find(Of JS_GridView)(f, "dgvList")
+        Dim row = Enumerable.Range(0, list.RowCount).Single(Function(i) CStr(list.GetRowCellValue(i, "PrintID")) = id)
+        If list.IsCustomSelection Then list.CheckSelection.SelectRow(row, True) Else list.FocusedRowHandle = row
+        Session.Press(f, "btnSave")
+    End Sub
+
+    ' YPCP: the wage price sheet's department picker puts the picked department on the sheet's workers page.
+    <Fact>
+    Public Sub WagePrice_DepartPickerAddsTheDepartment()
+        Plant()
+        Dim screen = Session.Open("YPCP")
+        Session.Press(screen, "btnAdd")
+        Tools(screen)
+        WhileShown(Of Welvotro.AP.AP_frmPrintList)(Sub() Session.Press(screen, "btnDepart"), Sub(f) Pick(f, "YPD1"))
+        Assert.Equal("YPD1", CStr(Session.Find(Of GridView)(screen, "dgbEmp").GetRowCellValue(0, "DepartID")))
+    End Sub
+
+    ' YPYG: the work sheet's worker picker lists the workers now in the sheet's department who haven't left, and puts the
+    ' picked worker with the worker's row key on the sheet.
+    <Fact>
+    Public Sub ItemSheet3_WorkerPickerAddsTheDepartmentsWorker()
+        Plant()
+        Exec("INSERT IGNORE INTO HR_tblEmpJob (RowID, EmpRowID, DepartID, Date1) VALUES ('YPTJ1', 'YPER1', 'YPD1', '2020-01-01')")
+        Dim screen = Session.Open("YPYG")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "slkDepartID", "YPD1")
+        Session.Enter(screen, "optShift", "1N1")
+        Tools(screen)
+        WhileShown(Of Welvotro.AP.AP_frmPrintList)(Sub() Session.Press(screen, "btnEmp"), Sub(f) Pick(f, "YPE1"))
+        Dim emp = Session.Find(Of GridView)(screen, "dgbEmp")
+        Assert.Equal({"YPE1", "YPER1"}, {CStr(emp.GetRowCellValue(0, "EmpID")), CStr(emp.GetRowCellValue(0, "EmpRowID"))})
+    End Sub
+
     ' YPYS: the day shift's schedule lists the category's machine; a line of production order YPMO1 is added on it through the
     ' add window, and the schedule read again shows the item and quantity.
     <Fact>

@@ -19,6 +19,8 @@ BEGIN
     SELECT m.TblName, m.KeyName, IF(m.NameCol = '', m.KeyName, m.NameCol) INTO t, k, n FROM CL_tblIDMap m WHERE m.CLID = FilterID;
     -- An item catalog's unit comes along: the plans' Get (BMS, BMP) puts it on each line picked.
     IF EXISTS (SELECT 1 FROM information_schema.COLUMNS c WHERE c.TABLE_SCHEMA = DATABASE() AND c.TABLE_NAME = t AND c.COLUMN_NAME = 'UMID') THEN SET u = ', UMID'; END IF;
+    -- An employee's row key comes along: the daily reports and work sheets put it on each worker picked.
+    IF EXISTS (SELECT 1 FROM information_schema.COLUMNS c WHERE c.TABLE_SCHEMA = DATABASE() AND c.TABLE_NAME = t AND c.COLUMN_NAME = 'EmpRowID') THEN SET u = CONCAT(u, ', EmpRowID'); END IF;
     IF t IS NULL THEN
         SELECT CAST('' AS CHAR(30)) AS PrintID, CAST('' AS CHAR(200)) AS PrintName, CZ_fnUnselected() AS IsSelected FROM DUAL WHERE 1 = 0;
     ELSE

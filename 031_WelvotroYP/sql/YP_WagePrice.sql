@@ -82,11 +82,12 @@ END //
 
 CREATE PROCEDURE YP_spWagePriceEmp_Load(IN MRowID VARCHAR(20), IN IsTemp BOOLEAN)
 BEGIN
-    SELECT d.RowID, d.MRowID, d.DepartID, d.EmpRowID, IFNULL(e.EmpID, '') AS EmpID, IFNULL(e.EmpName, '') AS EmpName
+    SELECT d.RowID, d.MRowID, d.DepartID, IFNULL(o.ObjectName1, '') AS ObjectName1, d.EmpRowID, IFNULL(e.EmpID, '') AS EmpID, IFNULL(e.EmpName, '') AS EmpName
       FROM (SELECT t.RowID, t.MRowID, t.DepartID, t.EmpRowID FROM YP_tblWagePriceEmp t WHERE IFNULL(IsTemp, 0) = 0 AND t.MRowID = MRowID
             UNION ALL
             SELECT t.RowID, t.MRowID, t.DepartID, t.EmpRowID FROM YP_tmpWagePriceEmp t WHERE IFNULL(IsTemp, 0) = 1 AND t.SessionID = MRowID) d
       LEFT JOIN HR_tblEmpList e ON e.EmpRowID = d.EmpRowID
+      LEFT JOIN CL_tblObjectList o ON o.ObjectID = d.DepartID
      ORDER BY e.EmpID;
 END //
 
