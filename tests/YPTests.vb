@@ -276,6 +276,23 @@ Public Class YPTests
         Assert.Equal({"YPE1", "YPER1"}, {CStr(emp.GetRowCellValue(0, "EmpID")), CStr(emp.GetRowCellValue(0, "EmpRowID"))})
     End Sub
 
+    ' YPYS: the schedule's model picker lists the models of the chosen capacity category, its machine picker the capacity machines
+    ' of the chosen line.
+    <Fact>
+    Public Sub DailySche_ModelAndMachinePickersListTheCategorysRows()
+        Plant()
+        Exec("UPDATE EM_tblMachine SET MacCateID = 'YPCAT' WHERE MachineID = 'YPMAC1'")
+        Dim screen = Session.Open("YPYS")
+        Session.Enter(screen, "slkMacCateID", "YPCAT")
+        Session.Find(Of Welvotro.AP.AP_ucPrintListed)(screen, "AP_ProdLine1").Text = "YPL1"
+        For Each row In {({"AP_ModelListed1", "YPMOD"}), ({"AP_Machine1", "YPMAC1"})}
+            Dim picker = Session.Find(Of Welvotro.AP.AP_ucPrintListed)(screen, row(0))
+            Dim box = Session.Find(Of DevExpress.XtraEditors.ButtonEdit)(picker, "txtID")
+            WhileShown(Of Welvotro.AP.AP_frmPrintList)(Sub() box.PerformClick(box.Properties.Buttons(0)), Sub(f) Pick(f, row(1)))
+            Assert.Equal(row(1), picker.Text)
+        Next
+    End Sub
+
     ' YPYS: the day shift's schedule lists the category's machine; a line of production order YPMO1 is added on it through the
     ' add window, and the schedule read again shows the item and quantity.
     <Fact>

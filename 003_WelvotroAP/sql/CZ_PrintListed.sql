@@ -15,16 +15,18 @@ CREATE FUNCTION CZ_fnUnselected() RETURNS BOOLEAN DETERMINISTIC RETURN FALSE //
 
 CREATE PROCEDURE CZ_spPrintListed_Find(IN FilterID VARCHAR(20), IN MenuID VARCHAR(10), IN UserID VARCHAR(20), IN `Where` TEXT)
 BEGIN
-    DECLARE t VARCHAR(64); DECLARE k VARCHAR(64); DECLARE n VARCHAR(64); DECLARE u VARCHAR(20) DEFAULT '';
+    DECLARE t VARCHAR(64); DECLARE k VARCHAR(64); DECLARE n VARCHAR(64); DECLARE u VARCHAR(20) DEFAULT ''; DECLARE j VARCHAR(200) DEFAULT '';
     SELECT m.TblName, m.KeyName, IF(m.NameCol = '', m.KeyName, m.NameCol) INTO t, k, n FROM CL_tblIDMap m WHERE m.CLID = FilterID;
     -- An item catalog's unit comes along: the plans' Get (BMS, BMP) puts it on each line picked.
     IF EXISTS (SELECT 1 FROM information_schema.COLUMNS c WHERE c.TABLE_SCHEMA = DATABASE() AND c.TABLE_NAME = t AND c.COLUMN_NAME = 'UMID') THEN SET u = ', UMID'; END IF;
     -- An employee's row key comes along: the daily reports and work sheets put it on each worker picked.
     IF EXISTS (SELECT 1 FROM information_schema.COLUMNS c WHERE c.TABLE_SCHEMA = DATABASE() AND c.TABLE_NAME = t AND c.COLUMN_NAME = 'EmpRowID') THEN SET u = CONCAT(u, ', EmpRowID'); END IF;
+    -- The model and machine pickers filter on the row as M and on its category's flags as C (IsCap, IsMaint).
+    IF FilterID IN ('EML', 'EEL') THEN SET j = ' M LEFT JOIN (SELECT c.MacCateID AS CateID, c.IsCap, c.IsMaint FROM EM_tblCategory c) C ON C.CateID = M.MacCateID'; END IF;
     IF t IS NULL THEN
         SELECT CAST('' AS CHAR(30)) AS PrintID, CAST('' AS CHAR(200)) AS PrintName, CZ_fnUnselected() AS IsSelected FROM DUAL WHERE 1 = 0;
     ELSE
-        SET @CZ_sql = CONCAT('SELECT CAST(', k, ' AS CHAR(30)) AS PrintID, ', n, ' AS PrintName, CZ_fnUnselected() AS IsSelected', u, ' FROM ', t, ' ',
+        SET @CZ_sql = CONCAT('SELECT CAST(', k, ' AS CHAR(30)) AS PrintID, ', n, ' AS PrintName, CZ_fnUnselected() AS IsSelected', u, ' FROM ', t, j, ' ',
                              IFNULL(`Where`, ''), ' ORDER BY 1');
         PREPARE CZ_stmt FROM @CZ_sql;
         EXECUTE CZ_stmt;
