@@ -293,6 +293,18 @@ Public Class YPTests
         Next
     End Sub
 
+    ' YPP71 and YPV41: the reports' container and transaction pickers list the open containers and the stock transactions.
+    <Fact>
+    Public Sub ReportPickers_ListContainersAndStockTransactions()
+        Exec("INSERT IGNORE INTO SS_tblContList (ContNo, ContType) VALUES ('YPCONT', '40HC')")
+        For Each row In {({"YPP71", "AP_ucCont1", "YPCONT"}), ({"YPV41", "AP_TransListed", "IA"})}
+            Dim picker = Session.Find(Of Welvotro.AP.AP_ucPrintListed)(Session.Open(row(0)), row(1))
+            Dim box = Session.Find(Of DevExpress.XtraEditors.ButtonEdit)(picker, "txtID")
+            WhileShown(Of Welvotro.AP.AP_frmPrintList)(Sub() box.PerformClick(box.Properties.Buttons(0)), Sub(f) Pick(f, row(2)))
+            Assert.Equal(row(2), picker.Text)
+        Next
+    End Sub
+
     ' YPYS: the day shift's schedule lists the category's machine; a line of production order YPMO1 is added on it through the
     ' add window, and the schedule read again shows the item and quantity.
     <Fact>
