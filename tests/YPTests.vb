@@ -149,6 +149,25 @@ Public Class YPTests
         Assert.Equal("YPE1", Session.Find(Of GridView)(screen, "dgvEmp").GetRowCellValue(0, "EmpID"))
     End Sub
 
+    ' YPSW: the cutting report's "IV" button takes each machine line's scale quantities as the line's quantities.
+    <Fact>
+    Public Sub DailyWorkSplit_TakesTheScaleQuantities()
+        Plant()
+        Dim screen = Session.Open("YPSW")
+        Session.Enter(screen, "slkDepartID", "YPD1")
+        Session.Enter(screen, "slkMacCateID", "YPCAT")
+        Session.Enter(screen, "optShift", "1N1")
+        Session.Press(Session.Find(Of Control)(screen, "JS_PrintBar1"), "btnPrint")
+        Session.Press(screen, "btnEdit")
+        Dim items = Session.Find(Of GridView)(screen, "dgbItem")
+        items.FocusedRowHandle = 0
+        items.GetDataRow(0)("QtyUM1SS") = 45D
+        Dim tabs = Session.Find(Of Control)(screen, "tabGrid")
+        tabs.Parent.Controls.OfType(Of FlowLayoutPanel).SelectMany(Function(p) p.Controls.OfType(Of Button)).
+            Single(Function(b) CStr(CType(b.Tag, DevExpress.XtraEditors.Controls.EditorButton).Tag) = "IV").PerformClick()
+        Assert.Equal(45D, CDec(items.GetRowCellValue(0, "QtyUM1IV")))
+    End Sub
+
     ' YPY9: the wage run prices each machine line with the price of its machine before its model's, and shares the amount among
     ' the report's workers by their hours; run again for the same period, it replaces its results.
     <Fact>
