@@ -268,6 +268,22 @@ Public Class YPTests
         Session.Press(f, "btnSave")
     End Sub
 
+    ' YPYO: on the other work sheet, the first worker put on a line brings the worker's row key and name.
+    <Fact>
+    Public Sub ItemSheet1_TheLinesWorkerBringsTheName()
+        Plant()
+        Exec("INSERT IGNORE INTO HR_tblEmpJob (RowID, EmpRowID, DepartID, Date1) VALUES ('YPTJ1', 'YPER1', 'YPD1', '2020-01-01')")
+        JS_dtEmp2 = Nothing
+        Dim screen = Session.Open("YPYO")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "slkDepartID", "YPD1")
+        Session.Enter(screen, "optShift", "1N1")
+        Dim lines = Session.Find(Of GridView)(screen, "dgbDetail")
+        Click(lines)
+        lines.SetRowCellValue(0, "Emp01ID", "YPE1")
+        Assert.Equal({"YPER1", "Công nhân thử"}, {CStr(lines.GetRowCellValue(0, "EmpRow01ID")), CStr(lines.GetRowCellValue(0, "EmpName"))})
+    End Sub
+
     ' YPCP: the wage price sheet's department picker puts the picked department on the sheet's workers page.
     <Fact>
     Public Sub WagePrice_DepartPickerAddsTheDepartment()
