@@ -537,4 +537,19 @@ Public Class HTTests
         Exec("DROP TABLE " & z & "ShiftVert`") : Exec("DROP TABLE " & z & "TimeOver`")
         Assert.Equal("HTT2:3.00:Từ Excel", CStr(Scalar("SELECT GROUP_CONCAT(d.EmpRowID, ':', d.OverHour, ':', d.Remark) FROM HT_tblTimeOver h JOIN HT_tblTimeOverDetail d ON d.MRowID = h.MRowID WHERE h.Memo1 = 'Tăng ca Excel'")))
     End Sub
+
+    ' HT91: the employee box's picker lists the employees who haven't left (HRE with IsLocked 0); the one picked fills the box.
+    <Fact>
+    Public Sub ViewCheck_EmployeePickerFillsTheBox()
+        Rows()
+        Dim screen = Session.Open("HT91")
+        Dim box = Session.Find(Of DevExpress.XtraEditors.ButtonEdit)(screen, "txtEmpID")
+        OnDialog(Of Welvotro.AP.AP_frmPrintList)(Sub(f)
+                                                     Session.Find(Of JS_FindBar)(f, "JS_FindBar1").Find()
+                                                     Dim list = Session.Find(Of JS_GridView)(f, "dgvList")
+                                                     list.FocusedRowHandle = Enumerable.Range(0, list.RowCount).Single(Function(i) CStr(list.GetRowCellValue(i, "PrintID")) = "HTT1")
+                                                     Session.Press(f, "btnSave")
+                                                 End Sub, Sub() box.PerformClick(box.Properties.Buttons(0)))
+        Assert.Equal("HTT1", box.Text)
+    End Sub
 End Class

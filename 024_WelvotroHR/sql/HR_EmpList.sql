@@ -73,13 +73,15 @@ CREATE TABLE HR_tblEmpQuit (
     KEY (EmpRowID, Date1)
 );
 
--- The employees as the pickers (CL_tblIDMap 'HRE') list them today: the department of the job in force, and whether a leave for good has begun.
+-- The employees as the pickers (CL_tblIDMap 'HRE') list them today: the department of the job in force, and whether a leave for good has begun
+-- (IsQuited, which HT's pickers read as IsLocked).
 CREATE VIEW HR_vwEmpPrint AS
+SELECT v.*, v.IsQuited AS IsLocked FROM (
 SELECT e.EmpRowID, e.EmpID, e.EmpName, IFNULL(j.DepartID, '') AS DepartID3,
        EXISTS (SELECT 1 FROM HR_tblEmpQuit q WHERE q.EmpRowID = e.EmpRowID AND q.iPause = 0 AND q.Date1 <= CURDATE()) AS IsQuited
   FROM HR_tblEmpList e
   LEFT JOIN HR_tblEmpJob j ON j.RowID = (SELECT j2.RowID FROM HR_tblEmpJob j2 WHERE j2.EmpRowID = e.EmpRowID AND j2.Date1 <= CURDATE()
-                                          ORDER BY j2.Date1 DESC LIMIT 1);
+                                          ORDER BY j2.Date1 DESC LIMIT 1)) v;
 
 DELIMITER //
 
