@@ -199,11 +199,91 @@ Public Class SMTests
         Assert.Equal("SI1", reopened.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single().ParaFR.ReportID)
     End Sub
 
+    ' Until disposed, does act once on the dialog T when it opens, then ends it; any other dialog or message is answered Cancel.
+    Private Shared Function OnDialog(Of T As Form)(act As Action(Of T)) As IDisposable
+        Dim timer As New Timer With {.Interval = 100}, done = False
+        AddHandler timer.Tick, Sub()
+                                   For Each f In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToArray()
+                                       If TypeOf f Is T AndAlso Not done Then
+                                           done = True
+                                           Try
+                                               act(CType(f, T))
+                                           Finally
+                                               If f.DialogResult = DialogResult.None Then f.DialogResult = DialogResult.Cancel
+                                           End Try
+                                       ElseIf Not TypeOf f Is T Then
+                                           f.DialogResult = DialogResult.Cancel
+                                       End If
+                                   Next
+                               End Sub
+        timer.Start()
+        Return timer
+    End Function
+
+    ' The note's discount button: ticked in its picker, the item policy (C01, 10 a unit from 1) discounts the line of 2 by 20 and the
+    ' order-value policy (C03, 5% from 100) that the note's 200 reaches adds its discount line of -10.
+    <Fact>
+    Public Sub Delivery_DisTakesTheTickedItemAndOrderValueDiscounts()
+        Clear()
+        Dim reopened = EnterNote("SI")
+        Exec("INSERT INTO SM_tblMatrixDis (MRowID, MatrixID, CalcID, Date1, Date2, Memo1, iApp) VALUES ('T7MD1', 'T7D-2', 'C01', CURDATE(), CURDATE(), 'T7 ck', 3), ('T7MD2', 'T7D-3', 'C03', CURDATE(), CURDATE(), 'T7 ck đơn', 3)")
+        Exec("INSERT INTO SM_tblMatrixDisItem (MRowID, ItemID, QtyUM1, UnitDis1, BaseAmt, PerDis) VALUES ('T7MD1', '" & Item & "', 1, 10, 0, 0), ('T7MD2', '" & Item & "', 0, 0, 100, 5)")
+        Dim setup = Welvotro.AP.AP_Shared.SetupSM, used = setup.IsUseSPD
+        setup.IsUseSPD = True
+        Try
+            Session.Press(reopened, "btnEdit")
+            Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(reopened, "tabDetail")
+            Invoke(tabs, "RaiseHeaderButtonClick", tabs.CustomHeaderButtons(0))
+            Using OnDialog(Of Welvotro.SM.SM_frmMatrixDisGet)(Sub(f)
+                                                                 Session.Press(f, "btnCalc")
+                                                                 Session.Find(Of GridView)(f, "dgvDisC12").SelectAll()
+                                                                 Session.Find(Of GridView)(f, "dgvDisC03").SelectAll()
+                                                                 Session.Press(f, "btnOK")
+                                                             End Sub)
+                Session.Press(reopened, "btnDis")
+            End Using
+        Finally
+            setup.IsUseSPD = used
+        End Try
+        Assert.Equal("20", Cell(reopened, "dgvItem", "BaseAmtDis"))
+        Dim view = Session.Find(Of GridView)(reopened, "dgvItem")
+        Assert.Equal({"-10"}, Enumerable.Range(0, view.RowCount).Where(Function(i) "C03".Equals(view.GetRowCellValue(i, "Label"))).Select(Function(i) CDec(view.GetRowCellValue(i, "BaseAmt")).ToString("0")).ToArray())
+    End Sub
+
     ' The sales return as the user enters it saves through the notes' procedure and comes back with its line on reopen.
     <Fact>
     Public Sub Return_SavesTheReturnEnteredOnTheScreenAndItComesBackOnReopen()
         Clear()
         EnterNote("ST")
+    End Sub
+
+    ' The return's note picker lists the customer's approved note; its line, ticked, comes into the return as the quantity left.
+    <Fact>
+    Public Sub Return_PickingANoteTakesItsLine()
+        Clear()
+        Dim note = Session.Find(Of Control)(EnterNote("SI"), "txtDocumentID").Text
+        Exec("UPDATE GA_tblEntry SET iApp = 3 WHERE DocumentID = '" & note & "'")
+        NoteAccounts()
+        Dim screen = Session.Open("ST")
+        Session.Press(screen, "btnAdd")
+        For Each box In {"slkObjectID", "slkDebtObjID"}
+            Session.Enter(screen, box, Customer)
+        Next
+        Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabDetail")
+        Invoke(tabs, "RaiseHeaderButtonClick", tabs.CustomHeaderButtons.Cast(Of Object).Single(Function(b) "Tool".Equals(CObj(b).Tag)))
+        Using OnDialog(Of Welvotro.SM.SM_frmReturnGSI)(Sub(f)
+                                                          Dim list = Session.Find(Of GridView)(f, "dgvList")
+                                                          list.SelectRow(Enumerable.Range(0, list.RowCount).Single(Function(i) CStr(list.GetRowCellValue(i, "DocumentID")) = note))
+                                                          Dim bar = Session.Find(Of Control)(f, "JS_PrintBar1")
+                                                          Session.Press(bar, "btnGrid")
+                                                          Session.Find(Of Welvotro.Libs.JS_GridBand)(f, "dgbItem").CheckSelection.SelectRow(0, True)
+                                                          Session.Press(bar, "btnPivot")
+                                                      End Sub)
+            Dim box = Session.Find(Of DevExpress.XtraEditors.ButtonEdit)(screen, "txtSIID")
+            box.PerformClick(box.Properties.Buttons(0))
+            Application.DoEvents()
+        End Using
+        Assert.Equal(note & " " & Item & " 2", Session.Find(Of Control)(screen, "txtSIID").Text & " " & Cell(screen, "dgvItem", "ItemID") & " " & Cell(screen, "dgvItem", "QtyUM"))
     End Sub
 
     ' Types a document number into the screen's tools flyout, as the user opens it from the lines' header, and takes its lines.

@@ -81,14 +81,16 @@ CREATE TABLE SM_tblDeliverySub (
 
 DELIMITER //
 
--- The notes of TransID (SM_frmDelivery SI, SM_frmReturn ST; alias G in the screens' Where), with the fields their headers
--- bind (the debt, invoice and customs dates the document's when none is kept, as the screens set them). The lines' accounts
--- and the debt's second account are not kept apart yet: they come as the note's.
+-- The notes, returns and invoices (SI, ST, SV) that Where picks (alias G; TransID is the asking screen's: a screen's Where keeps to
+-- its own kind, a picker's to the documents it takes, e.g. a return's to the notes), with the fields their headers bind (the debt,
+-- invoice and customs dates the document's when none is kept, as the screens set them; iInvoiced once an invoice SV takes a line).
+-- The lines' accounts and the debt's second account are not kept apart yet: they come as the note's.
 CREATE PROCEDURE SM_spDelivery_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
     SET @SM_sql = CONCAT('SELECT G.* FROM (SELECT e.MRowID, e.DocumentID, e.DocumentDate, DATE_FORMAT(e.DocumentDate, ''%Y/%m'') AS PeriodID, ',
         'e.EntryTime, e.Memo1, e.Memo2, e.ObjectID, IFNULL(o.ObjectName1, '''') AS ObjectName1, e.BranchID, e.TransID, e.iData, ',
         'e.OrglID, e.OrglRate, e.iApp, e.iClosed, e.CreatorID, 0 AS iColor, 0 AS iHadSV, '''' AS RefID, ',
+        'IF(EXISTS (SELECT 1 FROM SM_tblInvoiceItem i JOIN SM_tblDeliveryItem d ON d.RowID = i.RowID WHERE d.MRowID = e.MRowID AND i.MRowID <> ''''), 1, 0) AS iInvoiced, ',
         'IFNULL(s.DebtDate, e.DocumentDate) AS DebtDate, IFNULL(s.DebtObjID, '''') AS DebtObjID, IFNULL(s.DebtAcctID, '''') AS DebtAcctID, ',
         'IFNULL(s.DebtAcctID, '''') AS DebtAcctID2, IFNULL(s.DebtID, '''') AS DebtID, IFNULL(s.PaymentID, '''') AS PaymentID, ',
         'IFNULL(s.StaffID, '''') AS StaffID, IFNULL(s.DeliverID, '''') AS DeliverID, IFNULL(s.VatAcctID, '''') AS VatAcctID, ',
@@ -106,11 +108,10 @@ BEGIN
         '(SELECT IFNULL(SUM(d.OrglAmt), 0) FROM SM_tblDeliveryItem d WHERE d.MRowID = e.MRowID) AS OrglAmt, ',
         '(SELECT IFNULL(SUM(d.BaseAmt), 0) FROM SM_tblDeliveryItem d WHERE d.MRowID = e.MRowID) AS BaseAmt ',
         'FROM GA_tblEntry e JOIN SM_tblDelivery s ON s.MRowID = e.MRowID LEFT JOIN GA_tblEntryDev v ON v.MRowID = e.MRowID AND v.SessionID = '''' ',
-        'LEFT JOIN CL_tblObjectList o ON o.ObjectID = e.ObjectID ',
-        'WHERE (e.TransID = ? OR ? NOT IN (SELECT t.TransID FROM AD_tblTransList t WHERE t.ModuleID = ''SM''))) G ',
+        'LEFT JOIN CL_tblObjectList o ON o.ObjectID = e.ObjectID) G ',
         IFNULL(`Where`, ''), ' ORDER BY G.DocumentDate, G.DocumentID');
     PREPARE SM_stmt FROM @SM_sql;
-    EXECUTE SM_stmt USING TransID, TransID;
+    EXECUTE SM_stmt;
     DEALLOCATE PREPARE SM_stmt;
 END //
 

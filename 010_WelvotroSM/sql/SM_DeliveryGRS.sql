@@ -1,6 +1,7 @@
 -- The requisition lines a note (IS, SM_frmDeliveryGIS) or a return (IR) may take, with what is left of each in the base unit (its
 -- quantity less the notes' lines that carry it), priced as on the order line it came from: IsLoad 0, every line of the
--- requisitions picked under SessionID; IsLoad 1, the lines ticked under SessionID.
+-- requisitions picked under SessionID; IsLoad 1, the lines ticked under SessionID. The picker keeps a ticked line by its
+-- requisition's row, line and number under the source's prefix (ISMRowID, ISDRowID, ISID or IR...).
 
 DELIMITER //
 
@@ -16,7 +17,10 @@ BEGIN
            ROUND(q.Unit * q.QtyLeft, 2) AS OrglAmtBefVat, ROUND(q.Unit * q.QtyLeft * IFNULL(s.OrglRate, 1), 0) AS BaseAmtBefVat,
            IFNULL(o.VatID, '') AS VatID, 0 AS OrglAmtVat, 0 AS BaseAmtVat, IF(i.StoreID = '', IFNULL(c.StoreID, ''), i.StoreID) AS StoreID,
            i.LocalID, IFNULL(c.IvmAcctID, '') AS IvmAcctID, IFNULL(c.OffAcctID, '') AS OffAcctID, IFNULL(c.SaleAcctID, '') AS SaleAcctID,
-           i.Remark1, i.Remark2, 0 AS iRow
+           i.Remark1, i.Remark2, 0 AS iRow, i.MRowID AS ISMRowID, i.RowID AS ISDRowID, e.DocumentID AS ISID, i.MRowID AS IRMRowID,
+           i.RowID AS IRDRowID, e.DocumentID AS IRID, '' AS SIID, 0 AS IsScale,
+           0 AS IsFixed, 0 AS IsGift, ROUND(q.Unit * q.QtyLeft, 2) AS OrglAmtAftVat,
+           ROUND(q.Unit * q.QtyLeft * IFNULL(s.OrglRate, 1), 0) AS BaseAmtAftVat
       FROM IM_tblRequireItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID LEFT JOIN CL_tblItemList c ON c.ItemID = i.ItemID
       LEFT JOIN SM_tblOrderItem o ON o.RowID = i.SODRowID LEFT JOIN SM_tblOrder s ON s.MRowID = i.SOMRowID
       JOIN (SELECT x.RowID, IFNULL((SELECT IF(y.QtyUM1 = 0, y.UnitUM, y.OrglAmt / y.QtyUM1) FROM SM_tblOrderItem y WHERE y.RowID = x.SODRowID), 0) AS Unit,

@@ -358,11 +358,33 @@ END //
 
 -- The discount picker of the order and the note (SM_frmMatrixDisGet): the item lines (C01, C02: SDM12) and the order-value lines
 -- (C03: SDM03) of the approved, open policies of the branch (or of every branch) in force on SMDate that list the customer or
--- list none; Selected is the picker's tick.
+-- list none; Selected is the picker's tick (a Boolean: the screens read it under Not). Get1 first writes into the lines staged under SessionID (the quotation's, order's or
+-- note's by TransID) the discount of the policy line of their item (colour, size blank or the line's) whose quantities they reach
+-- (the most specific, largest quantity first): C01 its unit discounts times the line's quantities, C02 its percent of the line's
+-- amount; the screen reloads them. Get2 gives each order-value line that the staged lines' amount reaches its discount (BaseAmtDis).
+CREATE FUNCTION SM_fnMatrixDis(vDate DATE, vBranchID VARCHAR(10), vObjectID VARCHAR(50), vItemID VARCHAR(50), vColorID VARCHAR(25),
+    vSizeID VARCHAR(25), vQty1 DECIMAL(18,4), vQty2 DECIMAL(18,4), vAmt DECIMAL(18,4)) RETURNS DECIMAL(18,4)
+READS SQL DATA
+BEGIN
+    RETURN (SELECT ROUND(vQty1 * i.UnitDis1 + vQty2 * i.UnitDis2 + vAmt * i.PerDis / 100, 0)
+      FROM SM_tblMatrixDis p JOIN SM_tblMatrixDisItem i ON i.MRowID = p.MRowID
+     WHERE p.CalcID IN ('C01', 'C02') AND p.iApp >= 3 AND p.iClosed = 0 AND vDate BETWEEN p.Date1 AND p.Date2
+       AND p.BranchID IN ('', IFNULL(vBranchID, '')) AND (EXISTS (SELECT 1 FROM SM_tblMatrixDisObj o WHERE o.MRowID = p.MRowID AND o.ObjectID = vObjectID)
+        OR NOT EXISTS (SELECT 1 FROM SM_tblMatrixDisObj o WHERE o.MRowID = p.MRowID))
+       AND i.ItemID = vItemID AND i.ColorID IN ('', vColorID) AND i.SizeID IN ('', vSizeID) AND i.QtyUM1 <= vQty1 AND i.QtyUM2 <= vQty2
+     ORDER BY (i.ColorID <> '') + (i.SizeID <> '') DESC, i.QtyUM1 DESC, i.QtyUM2 DESC, p.Date1 DESC LIMIT 1);
+END //
+
 CREATE PROCEDURE SM_spMatrixDis_Get1(IN SessionID VARCHAR(20), IN TransID VARCHAR(10), IN BranchID VARCHAR(10), IN ObjectID VARCHAR(50),
     IN SMDate DATE)
 BEGIN
-    SELECT 0 AS Selected, p.MatrixID, p.CalcID, p.Memo1, i.ItemID, IFNULL(c.ItemName1, '') AS ItemName1, i.ColorID, i.SizeID,
+    UPDATE SM_tblQuoteTmp t SET t.BaseAmtDis = IFNULL(SM_fnMatrixDis(SMDate, BranchID, ObjectID, t.ItemID, t.ColorID, t.SizeID, t.QtyUM1,
+        t.QtyUM2, t.BaseAmt), t.BaseAmtDis) WHERE TransID = 'SQ' AND t.SessionID = SessionID;
+    UPDATE SM_tblOrderTmp t SET t.BaseAmtDis = IFNULL(SM_fnMatrixDis(SMDate, BranchID, ObjectID, t.ItemID, t.ColorID, t.SizeID, t.QtyUM1,
+        t.QtyUM2, t.BaseAmt), t.BaseAmtDis) WHERE TransID = 'SO' AND t.SessionID = SessionID;
+    UPDATE SM_tblDeliveryTmp t SET t.BaseAmtDis = IFNULL(SM_fnMatrixDis(SMDate, BranchID, ObjectID, t.ItemID, t.ColorID, t.SizeID, t.QtyUM1,
+        t.QtyUM2, t.BaseAmt), t.BaseAmtDis) WHERE TransID NOT IN ('SQ', 'SO') AND t.SessionID = SessionID;
+    SELECT CZ_fnUnselected() AS Selected, p.MatrixID, p.CalcID, p.Memo1, i.ItemID, IFNULL(c.ItemName1, '') AS ItemName1, i.ColorID, i.SizeID,
            i.QtyUM1, i.QtyUM2, i.UnitDis1, i.UnitDis2, i.PerDis
       FROM SM_tblMatrixDis p JOIN SM_tblMatrixDisItem i ON i.MRowID = p.MRowID LEFT JOIN CL_tblItemList c ON c.ItemID = i.ItemID
      WHERE p.CalcID IN ('C01', 'C02') AND p.iApp >= 3 AND p.iClosed = 0 AND SMDate BETWEEN p.Date1 AND p.Date2
@@ -374,9 +396,14 @@ END //
 CREATE PROCEDURE SM_spMatrixDis_Get2(IN SessionID VARCHAR(20), IN TransID VARCHAR(10), IN BranchID VARCHAR(10), IN ObjectID VARCHAR(50),
     IN SMDate DATE)
 BEGIN
-    SELECT 0 AS Selected, p.MatrixID, p.CalcID, p.Memo1, i.ItemID, IFNULL(c.ItemName1, '') AS ItemName1, i.BaseAmt, i.PerDis
+    DECLARE vAmt DECIMAL(18,4) DEFAULT IFNULL(CASE TransID
+        WHEN 'SQ' THEN (SELECT SUM(t.BaseAmt) FROM SM_tblQuoteTmp t WHERE t.SessionID = SessionID AND t.Label <> 'C03')
+        WHEN 'SO' THEN (SELECT SUM(t.BaseAmt) FROM SM_tblOrderTmp t WHERE t.SessionID = SessionID AND t.Label <> 'C03')
+        ELSE (SELECT SUM(t.BaseAmt) FROM SM_tblDeliveryTmp t WHERE t.SessionID = SessionID AND t.Label <> 'C03') END, 0);
+    SELECT CZ_fnUnselected() AS Selected, p.MatrixID, p.CalcID, p.Memo1, i.ItemID, IFNULL(c.ItemName1, '') AS ItemName1, i.BaseAmt, i.PerDis,
+           ROUND(vAmt * i.PerDis / 100, 0) AS BaseAmtDis
       FROM SM_tblMatrixDis p JOIN SM_tblMatrixDisItem i ON i.MRowID = p.MRowID LEFT JOIN CL_tblItemList c ON c.ItemID = i.ItemID
-     WHERE p.CalcID = 'C03' AND p.iApp >= 3 AND p.iClosed = 0 AND SMDate BETWEEN p.Date1 AND p.Date2
+     WHERE p.CalcID = 'C03' AND i.BaseAmt <= vAmt AND p.iApp >= 3 AND p.iClosed = 0 AND SMDate BETWEEN p.Date1 AND p.Date2
        AND p.BranchID IN ('', IFNULL(BranchID, '')) AND (EXISTS (SELECT 1 FROM SM_tblMatrixDisObj o WHERE o.MRowID = p.MRowID AND o.ObjectID = ObjectID)
         OR NOT EXISTS (SELECT 1 FROM SM_tblMatrixDisObj o WHERE o.MRowID = p.MRowID))
      ORDER BY p.MatrixID, i.RowID;

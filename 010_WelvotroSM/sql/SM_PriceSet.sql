@@ -95,7 +95,8 @@ DELIMITER //
 
 -- The order lines a note may take (SM_frmDeliveryGSO, SM_clsDelivery.ItemSO_Get), with what is left to deliver of each (its quantity
 -- less the saved notes' lines that carry it): IsLoad 0, every line of the orders picked under SessionID (CZ_tblSelectedList); IsLoad
--- 1, the lines ticked under SessionID (CZ_tblItemList mRowID/dRowID) as new note lines, priced as on the order.
+-- 1, the lines ticked under SessionID (CZ_tblItemList mRowID/dRowID) as new note lines, priced as on the order. The screen takes the
+-- first line's order, requisition and note numbers (SOID, RSID, SIID) into its boxes and reads the lines' flags (IsScale...).
 CREATE PROCEDURE SM_spDeliveryItem_GSO(IN SessionID VARCHAR(20), IN TransID VARCHAR(10), IN IsLoad BOOLEAN)
 BEGIN
     SELECT LEFT(REPLACE(UUID(), '-', ''), 20) AS RowID, '' AS MRowID, o.MRowID AS SOMRowID, o.RowID AS SODRowID, s.OrderID AS SOID,
@@ -109,7 +110,8 @@ BEGIN
            0 AS OrglAmtDis, 0 AS BaseAmtDis, ROUND(o.UnitUM * q.QtyLeft, 2) AS OrglAmtBefVat, ROUND(o.UnitUM * q.QtyLeft * s.OrglRate, 0) AS BaseAmtBefVat,
            o.VatID, 0 AS OrglAmtVat, 0 AS BaseAmtVat, IF(o.StoreID = '', IFNULL(c.StoreID, ''), o.StoreID) AS StoreID, '' AS LocalID,
            IFNULL(c.IvmAcctID, '') AS IvmAcctID, IFNULL(c.OffAcctID, '') AS OffAcctID, IFNULL(c.SaleAcctID, '') AS SaleAcctID,
-           o.Remark1, o.Remark2, o.Label, 0 AS iRow
+           o.Remark1, o.Remark2, o.Label, 0 AS iRow, '' AS RSID, '' AS SIID, 0 AS IsScale, 0 AS IsFixed, 0 AS IsGift,
+           ROUND(o.UnitUM * q.QtyLeft, 2) AS OrglAmtAftVat, ROUND(o.UnitUM * q.QtyLeft * s.OrglRate, 0) AS BaseAmtAftVat
       FROM SM_tblOrderItem o JOIN SM_tblOrder s ON s.MRowID = o.MRowID LEFT JOIN CL_tblItemList c ON c.ItemID = o.ItemID
       JOIN (SELECT x.RowID, x.QtyUM - IFNULL((SELECT SUM(d.QtyUM) FROM SM_tblDeliverySub b JOIN SM_tblDeliveryItem d ON d.RowID = b.RowID
                                                WHERE b.SODRowID = x.RowID), 0) AS QtyLeft FROM SM_tblOrderItem x) q ON q.RowID = o.RowID
@@ -120,7 +122,8 @@ BEGIN
 END //
 
 -- The delivery note lines a return may take (SM_frmReturn), with what is left to return of each (its quantity less the saved returns'
--- lines that carry it): IsLoad 0, every line of the notes picked under SessionID; IsLoad 1, the lines ticked under SessionID.
+-- lines that carry it): IsLoad 0, every line of the notes picked under SessionID; IsLoad 1, the lines ticked under SessionID. The
+-- return takes the first line's order, requisition and note numbers (SOID, RSID, SIID) into its boxes and reads the lines' flags.
 CREATE PROCEDURE SM_spDeliveryItem_GSI(IN SessionID VARCHAR(20), IN IsLoad BOOLEAN)
 BEGIN
     SELECT LEFT(REPLACE(UUID(), '-', ''), 20) AS RowID, '' AS MRowID, IFNULL(b.SOMRowID, '') AS SOMRowID, IFNULL(b.SODRowID, '') AS SODRowID,
@@ -133,7 +136,10 @@ BEGIN
            ROUND(d.UnitUM * q.QtyLeft * e.OrglRate, 0) AS BaseAmt, 0 AS PercentDis, 0 AS OrglAmtDis, 0 AS BaseAmtDis,
            ROUND(d.UnitUM * q.QtyLeft, 2) AS OrglAmtBefVat, ROUND(d.UnitUM * q.QtyLeft * e.OrglRate, 0) AS BaseAmtBefVat, d.VatID,
            0 AS OrglAmtVat, 0 AS BaseAmtVat, d.StoreID, d.LocalID, d.IvmAcctID, d.OffAcctID, d.SaleAcctID, d.DisAcctID, d.ProjID,
-           d.CostUM1, d.CostUM2, IFNULL(b.Remark1, '') AS Remark1, IFNULL(b.Remark2, '') AS Remark2, 0 AS iRow
+           d.CostUM1, d.CostUM2, IFNULL(b.Remark1, '') AS Remark1, IFNULL(b.Remark2, '') AS Remark2, 0 AS iRow,
+           IFNULL((SELECT so.OrderID FROM SM_tblOrder so WHERE so.MRowID = b.SOMRowID), '') AS SOID, '' AS RSID,
+           CAST(d.IsScale AS SIGNED) AS IsScale, CAST(d.IsFixed AS SIGNED) AS IsFixed, CAST(d.IsGift AS SIGNED) AS IsGift,
+           ROUND(d.UnitUM * q.QtyLeft, 2) AS OrglAmtAftVat, ROUND(d.UnitUM * q.QtyLeft * e.OrglRate, 0) AS BaseAmtAftVat
       FROM SM_tblDeliveryItem d JOIN GA_tblEntry e ON e.MRowID = d.MRowID AND e.TransID = 'SI'
       LEFT JOIN SM_tblDeliverySub b ON b.RowID = d.RowID LEFT JOIN CL_tblItemList c ON c.ItemID = d.ItemID
       JOIN (SELECT x.RowID, x.QtyUM - IFNULL((SELECT SUM(r.QtyUM) FROM SM_tblDeliverySub rb JOIN SM_tblDeliveryItem r ON r.RowID = rb.RowID

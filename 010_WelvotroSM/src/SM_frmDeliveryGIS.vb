@@ -5,7 +5,7 @@
 Public Class SM_frmDeliveryGIS : Inherits SM_frmDeliveryGSO
     Public Sub New()
         Name = "SM_frmDeliveryGIS" : Text = "Phiếu yêu cầu xuất" : page1.Text = "Phiếu yêu cầu xuất"
-        TransFrom = "IS" : TransTo = "SI" : ExceptText = " ((S.iApp>=3) AND (S.iClosed=0) AND (S.TransID='IS')" : DateField = "DocumentDate" : IsOrglFind = False
+        TransFrom = "IS" : TransTo = "SI" : ExceptText = " ((iApp>=3) AND (iClosed=0) AND (TransID='IS')" : DateField = "DocumentDate" : IsOrglFind = False
     End Sub
     Public Property ISDate As Date
         Get

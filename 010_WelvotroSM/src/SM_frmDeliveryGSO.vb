@@ -69,7 +69,7 @@ Public Class SM_frmDeliveryGSO
             .FindDefaultAdd(FindDef)
             If IsOrglFind Then .FindDefaultAdd(FindOrgl)
             .Except = ExceptText
-            .Except &= " AND (S.ObjectID='" & Replace(ObjectID, "'", "''") & "'))"
+            .Except &= " AND (ObjectID='" & Replace(ObjectID, "'", "''") & "'))"
             .FindLoad(TransFrom)
             .Find()
         End With

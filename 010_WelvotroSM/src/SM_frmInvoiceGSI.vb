@@ -63,8 +63,8 @@ Public Class SM_frmInvoiceGSI
             .IsLockNoneFind = False
             .FindDefaultAdd(FindDef)
             .FindDefaultAdd(FindOrgl)
-            .Except = " ((S.iApp>=3) AND (S.iInvoiced=0) AND (S.TransID='SI')"
-            .Except &= " AND (S.DebtObjID='" & Replace(DebtObjID, "'", "''") & "'))"
+            .Except = " ((iApp>=3) AND (iInvoiced=0) AND (TransID='SI')"
+            .Except &= " AND (DebtObjID='" & Replace(DebtObjID, "'", "''") & "'))"
             .FindLoad("SI")
             .Find()
         End With

@@ -67,7 +67,7 @@ Public Class SM_frmOrderGSO
             .FindDefaultAdd(FindDef)
             .FindDefaultAdd(FindOrgl)
             .Except = ExceptText
-            .Except &= " AND (S.ObjectID='" & Replace(ObjectID, "'", "''") & "'))"
+            .Except &= " AND (ObjectID='" & Replace(ObjectID, "'", "''") & "'))"
             .FindLoad(TransFrom)
             .Find()
         End With

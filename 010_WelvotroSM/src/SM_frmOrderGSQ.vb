@@ -5,7 +5,7 @@
 Public Class SM_frmOrderGSQ : Inherits SM_frmOrderGSO
     Public Sub New()
         Name = "SM_frmOrderGSQ" : Text = "Báo giá" : page1.Text = "Báo giá"
-        TransFrom = "SQ" : ExceptText = " ((S.iApp>=3) AND (S.iClosed=0)" : DateField = "QuoteDate"
+        TransFrom = "SQ" : ExceptText = " ((iApp>=3) AND (iClosed=0)" : DateField = "QuoteDate"
     End Sub
     Public Property SQDate As Date
         Get

@@ -5,7 +5,7 @@
 Public Class SM_frmReturnGIR : Inherits SM_frmDeliveryGSO
     Public Sub New()
         Name = "SM_frmReturnGIR" : Text = "Phiếu yêu cầu nhập" : page1.Text = "Phiếu yêu cầu nhập"
-        TransFrom = "IR" : TransTo = "ST" : ExceptText = " ((S.iApp>=3) AND (S.iClosed=0) AND (S.TransID='IR')" : DateField = "DocumentDate" : IsOrglFind = False
+        TransFrom = "IR" : TransTo = "ST" : ExceptText = " ((iApp>=3) AND (iClosed=0) AND (TransID='IR')" : DateField = "DocumentDate" : IsOrglFind = False
     End Sub
     Public Property IRDate As Date
         Get

@@ -5,7 +5,7 @@
 Public Class SM_frmReturnGSI : Inherits SM_frmDeliveryGSO
     Public Sub New()
         Name = "SM_frmReturnGSI" : Text = "Phiếu giao hàng" : page1.Text = "Phiếu giao hàng"
-        TransFrom = "SI" : TransTo = "ST" : ExceptText = " ((S.iApp>=3) AND (S.TransID='SI')" : DateField = "DocumentDate"
+        TransFrom = "SI" : TransTo = "ST" : ExceptText = " ((iApp>=3) AND (TransID='SI')" : DateField = "DocumentDate"
     End Sub
     Public Property SIDate As Date
         Get

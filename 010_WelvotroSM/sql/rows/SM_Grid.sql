@@ -194,3 +194,26 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('SM671', 'UMID', 'UMID', N'Đvt', 50, 4, 0, '', 6, 0, 0, 1, 0),
 ('SM671', 'QtyUM1', 'QtyUM1', N'Số lượng', 90, 2, 0, 'Q', 7, 1, 0, 1, 0),
 ('SM671', 'DevDate', 'DevDate', N'Ngày giao', 80, 3, 0, '', 8, 0, 0, 1, 0);
+
+-- The line grids of the pickers that bring a document's lines into an order, a note or a return (SM_frmOrderGSO/GSQ,
+-- SM_frmDeliveryGSO/GIS, SM_frmReturnGSO/GSI/GIR: GridID the source and the target, e.g. SO2SI): the note lines' item columns, read
+-- only, after the source document's number and date.
+INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly, IsCount, IsFilterRow, IsGroupPanel, IsShowFooter) VALUES
+('SO2SI', N'Đơn hàng: mặt hàng còn giao', 1, 0, 0, 0, 1), ('IS2SI', N'Phiếu yêu cầu xuất: mặt hàng', 1, 0, 0, 0, 1),
+('SO2ST', N'Đơn hàng: mặt hàng', 1, 0, 0, 0, 1), ('SI2ST', N'Phiếu giao hàng: mặt hàng còn trả', 1, 0, 0, 0, 1),
+('IR2ST', N'Phiếu yêu cầu nhập: mặt hàng', 1, 0, 0, 0, 1), ('SQ2SO', N'Báo giá: mặt hàng', 1, 0, 0, 0, 1),
+('SO2SO', N'Đơn hàng: mặt hàng', 1, 0, 0, 0, 1);
+INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex, IsSum, IsAllowEdit, IsVisible)
+SELECT g.GridID, c.ColName, c.ColField, c.GridCaption, c.ColWidth, c.ColType, 0, c.ColFormat, c.ColIndex + 2, c.IsSum, 0, c.IsVisible
+  FROM AP_tblGridColu c JOIN (SELECT 'SO2SI' AS GridID UNION ALL SELECT 'IS2SI' UNION ALL SELECT 'SO2ST' UNION ALL SELECT 'SI2ST'
+       UNION ALL SELECT 'IR2ST' UNION ALL SELECT 'SQ2SO' UNION ALL SELECT 'SO2SO') g
+ WHERE c.GridID = 'SII' AND c.ColName IN ('ItemID', 'ItemName1', 'ColorID', 'SizeID', 'UMID', 'QtyUM', 'UnitUM', 'OrglAmt', 'BaseAmt',
+       'Remark1', 'Remark2');
+INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex, IsSum, IsAllowEdit, IsVisible) VALUES
+('SO2SI', 'SOID', 'SOID', N'Đơn hàng', 100, 4, 0, '', 0, 0, 0, 1), ('SO2SI', 'SODate', 'SODate', N'Ngày đơn', 80, 3, 0, '', 1, 0, 0, 1),
+('SO2ST', 'SOID', 'SOID', N'Đơn hàng', 100, 4, 0, '', 0, 0, 0, 1), ('SO2ST', 'SODate', 'SODate', N'Ngày đơn', 80, 3, 0, '', 1, 0, 0, 1),
+('SO2SO', 'SOID', 'SOID', N'Đơn hàng', 100, 4, 0, '', 0, 0, 0, 1), ('SO2SO', 'SODate', 'SODate', N'Ngày đơn', 80, 3, 0, '', 1, 0, 0, 1),
+('SI2ST', 'SIID', 'SIID', N'Phiếu giao hàng', 100, 4, 0, '', 0, 0, 0, 1), ('SI2ST', 'SIDate', 'SIDate', N'Ngày phiếu', 80, 3, 0, '', 1, 0, 0, 1),
+('SQ2SO', 'SQID', 'SQID', N'Báo giá', 100, 4, 0, '', 0, 0, 0, 1), ('SQ2SO', 'SQDate', 'SQDate', N'Ngày báo giá', 80, 3, 0, '', 1, 0, 0, 1),
+('IS2SI', 'RSID', 'RSID', N'Phiếu yêu cầu', 100, 4, 0, '', 0, 0, 0, 1), ('IS2SI', 'RSDate', 'RSDate', N'Ngày phiếu', 80, 3, 0, '', 1, 0, 0, 1),
+('IR2ST', 'RSID', 'RSID', N'Phiếu yêu cầu', 100, 4, 0, '', 0, 0, 0, 1), ('IR2ST', 'RSDate', 'RSDate', N'Ngày phiếu', 80, 3, 0, '', 1, 0, 0, 1);
