@@ -250,6 +250,18 @@ Public Class SMTests
         Assert.Equal({"-10"}, Enumerable.Range(0, view.RowCount).Where(Function(i) "C03".Equals(view.GetRowCellValue(i, "Label"))).Select(Function(i) CDec(view.GetRowCellValue(i, "BaseAmt")).ToString("0")).ToArray())
     End Sub
 
+    ' The note's Setup button opens its rules' dialog with the late-delivery columns named for the note.
+    <Fact>
+    Public Sub Delivery_SetupOpensTheNotesRules()
+        Dim screen = Session.Open("SI")
+        Dim group = Session.Find(Of JS_GroupControl)(screen, "grbList")
+        Dim caption = ""
+        Using OnDialog(Of Welvotro.SM.SM_frmFrameworkSI)(Sub(f) caption = Session.Find(Of GridView)(f, "dgbList").Columns("fFarDevDate").Caption)
+            group.PerformCustomButtonClick(group.CustomHeaderButtons.Cast(Of DevExpress.XtraEditors.ButtonPanel.IBaseButton).First(Function(b) "Setup".Equals(b.Properties.Tag)))
+        End Using
+        Assert.Equal("Cho giao trễ hạn", caption)
+    End Sub
+
     ' The sales return as the user enters it saves through the notes' procedure and comes back with its line on reopen.
     <Fact>
     Public Sub Return_SavesTheReturnEnteredOnTheScreenAndItComesBackOnReopen()
