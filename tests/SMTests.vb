@@ -250,6 +250,18 @@ Public Class SMTests
         Assert.Equal({"-10"}, Enumerable.Range(0, view.RowCount).Where(Function(i) "C03".Equals(view.GetRowCellValue(i, "Label"))).Select(Function(i) CDec(view.GetRowCellValue(i, "BaseAmt")).ToString("0")).ToArray())
     End Sub
 
+    ' The note's commission button (per item) lists the note's item with its quantity and amount for the receivers to be entered.
+    <Fact>
+    Public Sub Delivery_Com1ListsTheNotesItemsForTheCommission()
+        Clear()
+        Dim reopened = EnterNote("SI")
+        Session.Press(reopened, "btnEdit")
+        Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(reopened, "tabDetail")
+        Invoke(tabs, "RaiseHeaderButtonClick", tabs.CustomHeaderButtons(0))
+        Session.Press(reopened, "btnCom1")
+        Assert.Equal(Item & " 2 200", Cell(reopened, "dgvCom", "ItemID") & " " & Cell(reopened, "dgvCom", "QtyUM1") & " " & Cell(reopened, "dgvCom", "BaseAmt"))
+    End Sub
+
     ' The note's Setup button opens its rules' dialog with the late-delivery columns named for the note.
     <Fact>
     Public Sub Delivery_SetupOpensTheNotesRules()

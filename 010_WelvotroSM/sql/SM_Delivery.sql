@@ -168,12 +168,13 @@ BEGIN
      ORDER BY o.iRow;
 END //
 
--- The note's commissions with the receiver's name (IsTmp is 0 from the screens: the saved ones).
+-- The note's commissions with the receiver's name and the item's units, which the commission buttons (SM_ComGet) fill (IsTmp is 0
+-- from the screens: the saved ones).
 CREATE PROCEDURE SM_spDeliveryCom_Load(IN MRowID VARCHAR(20), IN IsTmp TINYINT)
 BEGIN
     SELECT c.RowID, c.MRowID, c.ReceiverID, IFNULL(o.ObjectName1, '') AS ReceiverName, c.ItemID, c.QtyUM1, c.QtyUM2,
-           c.UnitCom1, c.UnitCom2, c.PerCom, c.BaseAmt, c.ComAmt
-      FROM SM_tblDeliveryCom c LEFT JOIN CL_tblObjectList o ON o.ObjectID = c.ReceiverID
+           c.UnitCom1, c.UnitCom2, c.PerCom, c.BaseAmt, c.ComAmt, IFNULL(i.UMID1, '') AS UMID1, IFNULL(i.UMID2, '') AS UMID2
+      FROM SM_tblDeliveryCom c LEFT JOIN CL_tblObjectList o ON o.ObjectID = c.ReceiverID LEFT JOIN CL_tblItemList i ON i.ItemID = c.ItemID
      WHERE c.MRowID = MRowID;
 END //
 

@@ -202,8 +202,8 @@ END //
 CREATE PROCEDURE SM_spOrderCom_Load(IN MRowID VARCHAR(20), IN IsTmp TINYINT)
 BEGIN
     SELECT c.RowID, c.MRowID, c.ReceiverID, IFNULL(o.ObjectName1, '') AS ReceiverName, c.ItemID, c.QtyUM1, c.QtyUM2,
-           c.UnitCom1, c.UnitCom2, c.PerCom, c.BaseAmt, c.ComAmt
-      FROM SM_tblOrderCom c LEFT JOIN CL_tblObjectList o ON o.ObjectID = c.ReceiverID
+           c.UnitCom1, c.UnitCom2, c.PerCom, c.BaseAmt, c.ComAmt, IFNULL(i.UMID1, '') AS UMID1, IFNULL(i.UMID2, '') AS UMID2
+      FROM SM_tblOrderCom c LEFT JOIN CL_tblObjectList o ON o.ObjectID = c.ReceiverID LEFT JOIN CL_tblItemList i ON i.ItemID = c.ItemID
      WHERE c.MRowID = MRowID;
 END //
 
