@@ -441,6 +441,21 @@ Public Class SMTests
         SaveNote("T7S3", "")
     End Sub
 
+    ' SM61: the order line of 10 with 6 delivered shows what is left, in quantity, percent and amount.
+    <Fact>
+    Public Sub Report61_ShowsWhatIsLeftOfTheOrder()
+        OrderSixDelivered()
+        Exec("UPDATE SM_tblOrderItem SET QtyUM1 = 10, BaseAmtBefVat = 1000 WHERE RowID = 'T7SOL'")
+        Dim screen = Session.Open("SM61")
+        Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date2 = Today
+        Session.Find(Of Welvotro.AP.AP_ucPrintListed)(screen, "AP_SOListed1").Text = "T7SO-1"
+        Session.Press(screen, "btnGrid")
+        Dim rows = Session.Find(Of GridView)(screen, "dgbGrid")
+        Assert.True(rows.Columns("BaseAmtBefVatRM").Visible)
+        Assert.Equal({"T7SO-1 10 6 4 60 1000 600 400"}, Enumerable.Range(0, rows.RowCount).Select(Function(i) rows.GetRowCellValue(i, "SOID") & " " &
+            String.Join(" ", {"QtyUM1", "QtyDev", "QtyLeft", "ProgrSO", "BaseAmtBefVatSO", "BaseAmtBefVatSI", "BaseAmtBefVatRM"}.Select(Function(c) CDec(rows.GetRowCellValue(i, c)).ToString("0.##")))).ToArray())
+    End Sub
+
     ' Delivering more of an order line than the order holds, counting the notes already saved, is listed; up to it is not.
     <Fact>
     Public Sub Delivery_LimitListsTheLinesOverTheOrder()

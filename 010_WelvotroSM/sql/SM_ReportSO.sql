@@ -15,7 +15,7 @@ BEGIN
     DROP TEMPORARY TABLE IF EXISTS SM_tmpLine;
     CREATE TEMPORARY TABLE SM_tmpLine AS
     SELECT r.MRowID, r.OrderID AS SOID, r.OrderDate, r.BranchID, r.ObjectID, IFNULL(o.ObjectName1, '') AS ObjectName1, r.StaffID, r.Memo1,
-           r.ContractNo, r.IsParent, r.iApp, r.iClosed, r.CreatorID, d.RowID, d.SOMRowID, d.SODRowID, d.DevDate, d.StoreID, d.ItemID,
+           r.ContractNo, r.IsParent, r.iApp, r.iClosed, r.CreatorID, d.RowID, d.SOMRowID, d.SODRowID, d.DevDate, d.LtdDate, d.StoreID, d.ItemID,
            IFNULL(c.ItemName1, '') AS ItemName1, IFNULL(c.ItemGrpID, '') AS ItemGrpID, d.ColorID, d.SizeID, d.UMID, d.QtyUM, d.QtyUM1, d.UnitUM,
            d.BaseAmt, d.BaseAmtBefVat, d.BaseAmtVat, d.IsReserve, IFNULL(k.QtyDev, 0) AS QtyDev, d.QtyUM1 - IFNULL(k.QtyDev, 0) AS QtyLeft
       FROM SM_tblOrder r JOIN SM_tblOrderItem d ON d.MRowID = r.MRowID
@@ -35,14 +35,19 @@ BEGIN
        AND PM_fnPick(SessionID, 'CLIZ', SizeID, d.SizeID);
 END //
 
--- Đơn hàng: tình trạng giao hàng (and SM69's order sales): each order line, what the notes delivered of it and what is left.
+-- Đơn hàng: tình trạng giao hàng (and SM69's order sales): each order line, what the notes delivered of it and what is left, in quantity,
+-- percent delivered (ProgrSO) and amount before VAT (ordered SO, delivered SI, left RM); OrderID is the number the row opens.
 CREATE PROCEDURE SM_rpt61Trial(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN SOID VARCHAR(250), IN CreatorID VARCHAR(250),
     IN ObjectID VARCHAR(250), IN ItemGrpID VARCHAR(250), IN ItemID VARCHAR(250), IN ColorID VARCHAR(250), IN SizeID VARCHAR(250), IN iSO TINYINT,
     IN iObject TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN IsAdmin BOOLEAN, IN LoginID VARCHAR(50), IN MenuID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
     CALL SM_spReport_Orders(SessionID, Date1, Date2, SOID, CreatorID, ObjectID, '', '', ItemGrpID, ItemID, ColorID, SizeID, iSO, iObject, IsBranch);
     DROP TEMPORARY TABLE IF EXISTS SM_tmpOut;
-    CREATE TEMPORARY TABLE SM_tmpOut AS SELECT l.* FROM SM_tmpLine l ORDER BY l.OrderDate, l.SOID, l.RowID;
+    CREATE TEMPORARY TABLE SM_tmpOut AS
+    SELECT l.*, l.SOID AS OrderID, IF(l.QtyUM1 = 0, 100, ROUND(l.QtyDev * 100 / l.QtyUM1, 2)) AS ProgrSO, l.BaseAmtBefVat AS BaseAmtBefVatSO,
+           IF(l.QtyUM1 = 0, 0, ROUND(l.BaseAmtBefVat * l.QtyDev / l.QtyUM1, 0)) AS BaseAmtBefVatSI,
+           l.BaseAmtBefVat - IF(l.QtyUM1 = 0, 0, ROUND(l.BaseAmtBefVat * l.QtyDev / l.QtyUM1, 0)) AS BaseAmtBefVatRM
+      FROM SM_tmpLine l ORDER BY l.OrderDate, l.SOID, l.RowID;
     CALL SM_spReport_Output(OutputName, 'SM_tmp61Trial1,SM_tmp61Trial2', IsReturn);
 END //
 

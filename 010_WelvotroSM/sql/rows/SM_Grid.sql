@@ -217,3 +217,24 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('SQ2SO', 'SQID', 'SQID', N'Báo giá', 100, 4, 0, '', 0, 0, 0, 1), ('SQ2SO', 'SQDate', 'SQDate', N'Ngày báo giá', 80, 3, 0, '', 1, 0, 0, 1),
 ('IS2SI', 'RSID', 'RSID', N'Phiếu yêu cầu', 100, 4, 0, '', 0, 0, 0, 1), ('IS2SI', 'RSDate', 'RSDate', N'Ngày phiếu', 80, 3, 0, '', 1, 0, 0, 1),
 ('IR2ST', 'RSID', 'RSID', N'Phiếu yêu cầu', 100, 4, 0, '', 0, 0, 0, 1), ('IR2ST', 'RSDate', 'RSDate', N'Ngày phiếu', 80, 3, 0, '', 1, 0, 0, 1);
+
+-- SM61's grid (SM_rpt61Trial, GridID SM61): each order line with what was delivered and what is left.
+INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly, IsCount, IsFilterRow, IsGroupPanel, IsShowFooter) VALUES
+('SM61', N'Đơn hàng: Tình trạng giao hàng', 1, 0, 1, 0, 1);
+INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex, IsSum, IsAllowEdit, IsVisible, IsFixed) VALUES
+('SM61', 'SOID', 'SOID', N'Số đơn hàng', 100, 4, 0, '', 0, 0, 0, 1, 1),
+('SM61', 'OrderDate', 'OrderDate', N'Ngày', 80, 3, 0, '', 1, 0, 0, 1, 1),
+('SM61', 'ObjectID', 'ObjectID', N'Khách hàng', 80, 4, 0, '', 2, 0, 0, 1, 0),
+('SM61', 'ObjectName1', 'ObjectName1', N'Tên khách hàng', 160, 4, 0, '', 3, 0, 0, 1, 0),
+('SM61', 'DevDate', 'DevDate', N'Ngày giao', 80, 3, 0, '', 4, 0, 0, 1, 0),
+('SM61', 'LtdDate', 'LtdDate', N'Hạn chót', 80, 3, 0, '', 5, 0, 0, 1, 0),
+('SM61', 'ItemID', 'ItemID', N'Mã hàng', 100, 4, 0, '', 6, 0, 0, 1, 0),
+('SM61', 'ItemName1', 'ItemName1', N'Tên hàng', 160, 4, 0, '', 7, 0, 0, 1, 0),
+('SM61', 'UMID', 'UMID', N'Đvt', 50, 4, 0, '', 8, 0, 0, 1, 0),
+('SM61', 'QtyUM1', 'QtyUM1', N'SL đặt', 90, 2, 0, 'Q', 9, 1, 0, 1, 0),
+('SM61', 'QtyDev', 'QtyDev', N'SL đã giao', 90, 2, 0, 'Q', 10, 1, 0, 1, 0),
+('SM61', 'QtyLeft', 'QtyLeft', N'SL còn lại', 90, 2, 0, 'Q', 11, 1, 0, 1, 0),
+('SM61', 'ProgrSO', 'ProgrSO', N'% Đã giao', 70, 2, 0, 'N2', 12, 0, 0, 1, 0),
+('SM61', 'BaseAmtBefVatSO', 'BaseAmtBefVatSO', N'Tiền đặt', 110, 2, 0, 'B', 13, 1, 0, 1, 0),
+('SM61', 'BaseAmtBefVatSI', 'BaseAmtBefVatSI', N'Tiền đã giao', 110, 2, 0, 'B', 14, 1, 0, 1, 0),
+('SM61', 'BaseAmtBefVatRM', 'BaseAmtBefVatRM', N'Tiền còn lại', 110, 2, 0, 'B', 15, 1, 0, 1, 0);
