@@ -32,7 +32,7 @@ Public Class IMTests
         Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('" & Acct & "', 'Kho thử', 0)")
         Exec("INSERT IGNORE INTO CL_tblStoreList (StoreID, StoreName1) VALUES ('" & S1 & "', 'Kho một'), ('" & S2 & "', 'Kho hai')")
         Exec("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, IsCustomer) VALUES ('T9MO', 'Đối tượng thử', 1)")
-        Exec("INSERT IGNORE INTO CL_tblItemIEMode (IEModeID, IEModeName1, iIEMode, TransID) VALUES ('T9MIT', 'Chuyển thử', 3, 'IT')")
+        Exec("INSERT IGNORE INTO CL_tblItemIEMode (IEModeID, IEModeName1, iIEMode, TransID) VALUES ('T9MIT', 'Chuyển thử', 3, 'IT'), ('T9MIN', 'Nhận thử', 3, 'IN')")
         For Each t In {"IM_tblEntry", "IM_tblMove", "IM_tblAlter", "IM_tblRequire", "IM_tblRecord", "IM_tblMaster", "GA_tblEntry"}
             Exec("DELETE FROM " & t & " WHERE MRowID IN (SELECT MRowID FROM IM_tblEntryItem WHERE ItemID = '" & Item & "' UNION " &
                  "SELECT MRowID FROM IM_tblRequireItem WHERE ItemID = '" & Item & "' UNION SELECT MRowID FROM IM_tblRecordItem WHERE ItemID = '" & Item & "' UNION " &
@@ -85,6 +85,28 @@ Public Class IMTests
             Return .ReturnDataTable().Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", cols.Select(Function(c) If(TypeOf r(c) Is Decimal, CDec(r(c)).ToString("0.##", Globalization.CultureInfo.InvariantCulture), CStr(r(c)))))).ToArray()
         End With
     End Function
+
+    ' Presses the button of box on screen and, in the picker it opens, ticks every document listed and every line of them and takes them.
+    Private Shared Sub Pick(screen As Form, box As String)
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   For Each f In Application.OpenForms.OfType(Of IM_frmGet).Where(Function(g) g.Modal).ToArray()
+                                       timer.Stop()
+                                       Session.Find(Of GridView)(f, "dgvList").SelectAll()
+                                       Session.Press(f, "btnGrid")
+                                       Dim lines = Session.Find(Of JS_GridBand)(f, "dgbItem")
+                                       For i = 0 To lines.RowCount - 1
+                                           lines.CheckSelection.SelectRow(i, True)
+                                       Next
+                                       Session.Press(f, "btnPivot")
+                                       If f.DialogResult = DialogResult.None Then f.DialogResult = DialogResult.Cancel
+                                   Next
+                               End Sub
+        timer.Start()
+        Dim edit = Session.Find(Of DevExpress.XtraEditors.ButtonEdit)(screen, box)
+        edit.PerformClick(edit.Properties.Buttons(0))
+        timer.Dispose()
+    End Sub
 
     Private Shared Function Bal(store As String) As Decimal
         Return CDec(Rows("SELECT IM_fnQtyBal('" & Item & "', '', '', '" & store & "', '', 1)")(0))
@@ -551,5 +573,52 @@ Public Class IMTests
         End Using
         Assert.Equal(1, CType(screen, JS_Form).iStatus)
         Assert.Equal({"10 20"}, Rows("SELECT CONCAT(CAST(CostUM1 AS DOUBLE), ' ', CAST(CostUM2 AS DOUBLE)) FROM IM_tblEvaluteItem WHERE ItemID = '" & Item & "'"))
+    End Sub
+
+    <Fact>
+    Public Sub RequisitionPicker_OfAVoucher_ListsTheApprovedRequisitionsItCarriesOutAndBringsInTheirLines()
+        Clear()
+        Dim rs As New IM_clsRequire With {.Trans = New JS_clsTrans With {.TransID = "IS"}, .iSave = 2, .SessionID = JS_Funs.JS_NewID}
+        rs.ListLoad(" WHERE (1=0)")
+        Dim head = rs.ListAdd()
+        head("TransIV") = "IE" : head("ObjectID") = "T9MO"
+        rs.ItemLoad(True)
+        Dim line = rs.ItemNew()
+        line("ItemID") = Item : line("StoreID") = S1 : line("QtyUM1") = 6D
+        Assert.True(rs.ItemSave() AndAlso rs.ListSave())
+        Exec("UPDATE GA_tblEntry SET iApp = 3 WHERE MRowID = '" & CStr(rs.ListPosition()("MRowID")) & "'")
+        ' The requisitions' own screen opens on the open ones (a number of shipments each) and adds a new one.
+        Dim list = Session.Open("IS")
+        Session.Press(list, "btnAdd")
+        Assert.Equal(2, CType(list, JS_Form).iStatus)
+        Dim screen = Session.Open("IE")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "slkObjectID", "T9MO")
+        Pick(screen, "txtIRSID")
+        Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
+        Assert.Equal({Item & " 6"}, Enumerable.Range(0, lines.RowCount).Select(Function(i) lines.GetRowCellValue(i, "ItemID") & " " & CDec(lines.GetRowCellValue(i, "QtyUM1")).ToString("0.##")))
+    End Sub
+
+    <Fact>
+    Public Sub TransferInPicker_ListsTheIssuesSentToItsBranchAndBringsInWhatIsLeftOfThem()
+        Clear()
+        Stock("II", S1, 10D, 1000D, Today)
+        ' The issues' own screen adds one before any search.
+        Dim issues = Session.Open("IX")
+        Session.Press(issues, "btnAdd")
+        Assert.Equal(2, CType(issues, JS_Form).iStatus)
+        Dim ix = CStr(Move("IX", S1, "", 8D).ListPosition()("MRowID"))
+        Exec("UPDATE IM_tblMove SET BranchID2 = '" & JS_BranchID & "' WHERE MRowID = '" & ix & "'")
+        Exec("UPDATE GA_tblEntry SET ObjectID = 'T9MO', iApp = 3 WHERE MRowID = '" & ix & "'")
+        Dim screen = Session.Open("IN")
+        Session.Press(screen, "btnAdd")
+        For Each box In {"slkObjectID", "slkObjectID2"}
+            Session.Enter(screen, box, "T9MO")
+        Next
+        Session.Enter(screen, "slkIEmodeID", "T9MIN")
+        Session.Enter(screen, "cmbBranchID1", JS_BranchID)
+        Pick(screen, "txtIXID")
+        Dim lines = Session.Find(Of JS_GridBand)(screen, "dgbItem")
+        Assert.Equal({Item & " 8"}, Enumerable.Range(0, lines.RowCount).Select(Function(i) lines.GetRowCellValue(i, "ItemID") & " " & CDec(lines.GetRowCellValue(i, "QtyUM1")).ToString("0.##")))
     End Sub
 End Class

@@ -71,7 +71,7 @@ BEGIN
     RETURN IF(pIsFront, CONCAT(LPAD(vNo, vLen, '0'), vFix), CONCAT(vFix, LPAD(vNo, vLen, '0')));
 END //
 
--- The transfers of TransID that Where (alias G) selects; ProgrIX: the share (%) of an IX's quantity that INs have taken in.
+-- The transfers of TransID (IN: the IXs too, which its picker takes in) that Where (alias G) selects; ProgrIX: the share (%) of an IX's quantity that INs have taken in.
 CREATE PROCEDURE IM_spMove_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
     SET @IM_TransID = TransID;
@@ -87,10 +87,10 @@ BEGIN
         'IFNULL((SELECT LEAST(100, ROUND(100 * SUM(n.QtyUM1) / NULLIF((SELECT SUM(x.QtyUM1) FROM IM_tblMoveItem x WHERE x.MRowID = e.MRowID), 0))) ',
         'FROM IM_tblMoveItem n WHERE n.IXMRowID = e.MRowID AND n.MRowID <> e.MRowID), 0) AS ProgrIX ',
         'FROM GA_tblEntry e JOIN IM_tblMove m ON m.MRowID = e.MRowID LEFT JOIN CL_tblObjectList o ON o.ObjectID = e.ObjectID ',
-        'LEFT JOIN GA_tblEntryDev v ON v.MRowID = e.MRowID AND v.SessionID = '''' WHERE e.TransID = ?) G ',
+        'LEFT JOIN GA_tblEntryDev v ON v.MRowID = e.MRowID AND v.SessionID = '''' WHERE e.TransID = ? OR (? = ''IN'' AND e.TransID = ''IX'')) G ',
         IFNULL(`Where`, ''), ' ORDER BY G.DocumentDate, G.DocumentID');
     PREPARE IM_stmt FROM @IM_sql;
-    EXECUTE IM_stmt USING @IM_TransID;
+    EXECUTE IM_stmt USING @IM_TransID, @IM_TransID;
     DEALLOCATE PREPARE IM_stmt;
 END //
 

@@ -12,7 +12,7 @@ CREATE TABLE IM_tblRequire (
     ObjectID2   VARCHAR(50)  NOT NULL DEFAULT '',
     DevTruckID  VARCHAR(50)  NOT NULL DEFAULT '',
     DevAddrID   VARCHAR(50)  NOT NULL DEFAULT '',
-    DevShipNo   VARCHAR(50)  NOT NULL DEFAULT '',
+    DevShipNo   TINYINT UNSIGNED NOT NULL DEFAULT 0,
     DevDate     DATE         NULL,
     DevDate1    DATETIME     NULL,
     DevDate2    DATETIME     NULL,
@@ -69,7 +69,7 @@ BEGIN
          + IFNULL((SELECT SUM(m.QtyUM1) FROM IM_tblMoveItem m WHERE m.IRSRowID = pRowID), 0);
 END //
 
--- The requisitions of TransID that Where (alias R) selects.
+-- The requisitions of TransID, or those a voucher of TransID carries out (TransIV: a picker's), that Where (alias R) selects.
 CREATE PROCEDURE IM_spRequire_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
     SET @IM_TransID = TransID;
@@ -81,7 +81,7 @@ BEGIN
         'IFNULL((SELECT LEAST(100, ROUND(100 * SUM(LEAST(i.QtyUM1, IM_fnQtyRS(i.RowID))) / NULLIF(SUM(i.QtyUM1), 0))) ',
         'FROM IM_tblRequireItem i WHERE i.MRowID = e.MRowID), 0) AS ProgrRS ',
         'FROM GA_tblEntry e JOIN IM_tblRequire q ON q.MRowID = e.MRowID LEFT JOIN CL_tblObjectList o ON o.ObjectID = e.ObjectID ',
-        'WHERE e.TransID = ? OR IFNULL(?, '''') = '''') R ', IFNULL(`Where`, ''), ' ORDER BY R.DocumentDate, R.DocumentID');
+        'WHERE ? IN (e.TransID, q.TransIV) OR IFNULL(?, '''') = '''') R ', IFNULL(`Where`, ''), ' ORDER BY R.DocumentDate, R.DocumentID');
     PREPARE IM_stmt FROM @IM_sql;
     EXECUTE IM_stmt USING @IM_TransID, @IM_TransID;
     DEALLOCATE PREPARE IM_stmt;
@@ -100,7 +100,7 @@ END //
 CREATE PROCEDURE IM_spRequire_Save(IN MRowID VARCHAR(20), IN DocumentID VARCHAR(50), IN DocumentDate DATE, IN Memo1 VARCHAR(250),
     IN Memo2 VARCHAR(250), IN ObjectID VARCHAR(50), IN AssignTo VARCHAR(20), IN BranchID VARCHAR(10), IN TransID VARCHAR(10),
     IN TransRQ VARCHAR(10), IN TransIV VARCHAR(10), IN IEmodeID VARCHAR(50), IN DevTruckID VARCHAR(50), IN DevAddrID VARCHAR(50),
-    IN DevShipNo VARCHAR(50), IN DevDate DATE, IN DevDate1 DATETIME, IN DevDate2 DATETIME, IN ContDate DATE, IN DeclDate DATE,
+    IN DevShipNo TINYINT UNSIGNED, IN DevDate DATE, IN DevDate1 DATETIME, IN DevDate2 DATETIME, IN ContDate DATE, IN DeclDate DATE,
     IN DevAddr VARCHAR(500), IN DevRequirer VARCHAR(250), IN DevShipper VARCHAR(250), IN DevReceiver VARCHAR(250),
     IN DevChecker VARCHAR(250), IN DevDriver VARCHAR(250), IN DevRemark VARCHAR(500), IN iApp TINYINT, IN CreatorID VARCHAR(20),
     IN iSave TINYINT, IN FixedID VARCHAR(50), IN LenNo TINYINT, IN IsFront BOOLEAN, IN IsAutoID BOOLEAN, IN SessionID VARCHAR(20))
@@ -119,7 +119,7 @@ BEGIN
     REPLACE INTO IM_tblRequire (MRowID, AssignTo, TransRQ, TransIV, IEModeID, DevTruckID, DevAddrID, DevShipNo, DevDate, DevDate1, DevDate2,
            ContDate, DeclDate, DevAddr, DevRequirer, DevShipper, DevReceiver, DevChecker, DevDriver, DevRemark)
     VALUES (vID, IFNULL(AssignTo, ''), IFNULL(TransRQ, ''), IFNULL(TransIV, ''), IFNULL(IEmodeID, ''), IFNULL(DevTruckID, ''),
-            IFNULL(DevAddrID, ''), IFNULL(DevShipNo, ''), DevDate, DevDate1, DevDate2, ContDate, DeclDate, IFNULL(DevAddr, ''),
+            IFNULL(DevAddrID, ''), IFNULL(DevShipNo, 0), DevDate, DevDate1, DevDate2, ContDate, DeclDate, IFNULL(DevAddr, ''),
             IFNULL(DevRequirer, ''), IFNULL(DevShipper, ''), IFNULL(DevReceiver, ''), IFNULL(DevChecker, ''), IFNULL(DevDriver, ''),
             IFNULL(DevRemark, ''));
     IF EXISTS (SELECT 1 FROM IM_tmpRequireItem t WHERE t.SessionID = SessionID) THEN

@@ -56,8 +56,8 @@ Public Class IM_frmGet : Inherits Libs.JS_Form
             .FindDefaultAdd(New Libs.JS_Find With {.DataField = "BranchID", .DataFunc = "Like", .DataValue = BranchID})
             If BranchID2 <> "" Then .FindDefaultAdd(New Libs.JS_Find With {.DataField = "BranchID2", .DataFunc = "Like", .DataValue = BranchID2})
             .FindDefaultAdd(New Libs.JS_Find With {.DataField = ObjectField, .DataFunc = "Like", .DataValue = ObjectID})
-            ' Approved documents that are still open.
-            .Except = "((G.iApp>=3) AND (G.iClosed=0))"
+            ' Approved documents that are still open (IM's own sources: of the picker's type).
+            .Except = "((iApp>=3) AND (iClosed=0)" & If(TransID1 Like "I[SRX]", " AND (TransID='" & TransID1 & "')", "") & ")"
             .FindLoad("G" & TransID1)
             .Find()
         End With
