@@ -621,4 +621,16 @@ Public Class IMTests
         Dim lines = Session.Find(Of JS_GridBand)(screen, "dgbItem")
         Assert.Equal({Item & " 8"}, Enumerable.Range(0, lines.RowCount).Select(Function(i) lines.GetRowCellValue(i, "ItemID") & " " & CDec(lines.GetRowCellValue(i, "QtyUM1")).ToString("0.##")))
     End Sub
+    <Fact>
+    Public Sub SalesOrderPicker_OfAVoucher_BringsInTheLinesOfTheTickedOrders()
+        Clear()
+        Exec("INSERT INTO SM_tblOrder (MRowID, OrderID, OrderDate, ObjectID, BranchID) VALUES ('T9MSO', 'T9MSO', CURDATE(), 'T9MO', '" & JS_BranchID & "')")
+        Exec("INSERT INTO SM_tblOrderItem (RowID, MRowID, ItemID, StoreID, QtyUM1) VALUES ('T9MSO1', 'T9MSO', '" & Item & "', '" & S1 & "', 3)")
+        Dim screen = Session.Open("IE")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "slkObjectID", "T9MO")
+        Pick(screen, "txtSOID")
+        Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
+        Assert.Equal({Item & " " & S1 & " 3"}, Enumerable.Range(0, lines.RowCount).Select(Function(i) lines.GetRowCellValue(i, "ItemID") & " " & lines.GetRowCellValue(i, "StoreID") & " " & CDec(lines.GetRowCellValue(i, "QtyUM1")).ToString("0.##")))
+    End Sub
 End Class

@@ -132,10 +132,11 @@ CREATE TABLE SM_tblDeliveryCom LIKE SM_tblOrderCom;
 
 DELIMITER //
 
--- The order list of SM_frmOrder (alias S in the screen's Where), with the fields its header binds and its lines' totals.
+-- The order list of SM_frmOrder (alias S in the screen's Where), with the fields its header binds and its lines' totals (number and
+-- date also as DocumentID/DocumentDate, which IM's pickers read).
 CREATE PROCEDURE SM_spOrder_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
-    SET @SM_sql = CONCAT('SELECT S.* FROM (SELECT o.*, DATE_FORMAT(o.OrderDate, ''%Y/%m'') AS PeriodID, ',
+    SET @SM_sql = CONCAT('SELECT S.* FROM (SELECT o.*, DATE_FORMAT(o.OrderDate, ''%Y/%m'') AS PeriodID, o.OrderID AS DocumentID, o.OrderDate AS DocumentDate, ',
         'IFNULL(c.ObjectName1, '''') AS ObjectName1, IFNULL(c.NationID, '''') AS NationID, ',
         'IFNULL((SELECT g.SNSigner FROM CL_tblObjectSigner g WHERE g.RowID = o.ObjSignID), '''') AS SNSigner, ',
         '0 AS ProgrSO, 0 AS ProgrMP, 0 AS iColor, ',

@@ -296,8 +296,17 @@ BEGIN
     CALL IM_spInsideItem_Out();
 END //
 
+-- The picker's lines (IsLoad 0): those of the orders ticked under SessionID (mRowID, dRowID: order and line); IsLoad 1: those it kept.
 CREATE PROCEDURE IM_spInsideItem_GSO(IN SessionID VARCHAR(20), IN TransIV VARCHAR(10), IN IsLoad BOOLEAN)
-BEGIN CALL IM_spInsideItem_Pick(SessionID, 1); END //
+BEGIN
+    IF IFNULL(IsLoad, 0) THEN CALL IM_spInsideItem_Pick(SessionID, 1);
+    ELSE
+        SELECT d.MRowID AS mRowID, d.RowID AS dRowID, o.OrderID AS DocumentID, d.ItemID, IFNULL(c.ItemName1, '') AS ItemName1, d.ColorID,
+               d.SizeID, d.AbcID, d.StoreID, IFNULL(c.UMID1, '') AS UMID1, IFNULL(c.UMID2, '') AS UMID2, d.QtyUM1, d.QtyUM2, d.QtyUM3
+          FROM SM_tblOrderItem d JOIN SM_tblOrder o ON o.MRowID = d.MRowID LEFT JOIN CL_tblItemList c ON c.ItemID = d.ItemID
+         WHERE EXISTS (SELECT 1 FROM CZ_tblSelectedList s WHERE s.SessionID = SessionID AND s.MRowID = d.MRowID);
+    END IF;
+END //
 
 -- The lines of the internal receipts (II) picked under SessionID, as issue lines (IE) that take the same goods out again.
 CREATE PROCEDURE IM_spInsideItem_GII(IN SessionID VARCHAR(20), IN IsLoad BOOLEAN)
