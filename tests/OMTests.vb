@@ -556,4 +556,30 @@ Public Class OMTests
         lines = Session.Find(Of GridView)(reopened, "dgbItem")
         Assert.Equal(Item & " 30", lines.GetRowCellValue(0, "FItemID") & " " & CDec(lines.GetRowCellValue(0, "QtyUM1")).ToString("0.##"))
     End Sub
+
+    ' OT's requisition picker: an issue requisition meant for OT (10 of the product on the vendor's order) is listed, its line is
+    ' picked, and the return takes the line and the order.
+    <Fact>
+    Public Sub Return_RequisitionPickerTakesTheRequisitionsLine()
+        Clear()
+        Receipt()
+        Exec("DELETE FROM IM_tblRequireItem WHERE MRowID = 'T8IS9'")
+        Exec("DELETE FROM IM_tblRequire WHERE MRowID = 'T8IS9'")
+        Exec("INSERT INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, ObjectID, BranchID, TransID, iApp) VALUES ('T8IS9', 'T8IS-9', CURDATE(), '" & Vendor & "', '" & JS_BranchID & "', 'IS', 3)")
+        Exec("INSERT INTO IM_tblRequire (MRowID, TransIV) VALUES ('T8IS9', 'OT')")
+        Exec("INSERT INTO IM_tblRequireItem (RowID, MRowID, MOMRowID, ItemID, QtyUM1, StoreID) VALUES ('T8IS9I', 'T8IS9', 'T8OO1', '" & Item & "', 10, 'T8OK')")
+        Dim screen = Session.Open("OT")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "slkObjectID", Vendor)
+        Dim picker = Session.Find(Of DevExpress.XtraEditors.ButtonEdit)(screen, "txtISID")
+        OnDialog(Of Welvotro.OM.OM_frmReturnGIS)(Sub(f)
+                                                     Session.Find(Of GridView)(f, "dgvList").SelectRow(0)
+                                                     Session.Press(f, "btnGrid")
+                                                     Session.Find(Of GridView)(f, "dgvItem").SelectRow(0)
+                                                     Session.Press(f, "btnPivot")
+                                                 End Sub, Sub() picker.PerformClick(picker.Properties.Buttons(0)))
+        Dim lines = Session.Find(Of GridView)(screen, "dgvItemF")
+        Assert.Equal("T8IS-9 T8OO-1 " & Item & " 10", picker.Text & " " & Session.Find(Of Control)(screen, "txtMOID").Text & " " &
+                     lines.GetRowCellValue(0, "FItemID") & " " & CDec(lines.GetRowCellValue(0, "QtyUM1")).ToString("0.##"))
+    End Sub
 End Class

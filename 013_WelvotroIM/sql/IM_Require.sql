@@ -69,7 +69,7 @@ BEGIN
          + IFNULL((SELECT SUM(m.QtyUM1) FROM IM_tblMoveItem m WHERE m.IRSRowID = pRowID), 0);
 END //
 
--- The requisitions of TransID that Where (alias R) selects.
+-- The requisitions of TransID, or meant for the document TransID (TransIV) a picker fills, that Where (alias R) selects.
 CREATE PROCEDURE IM_spRequire_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
     SET @IM_TransID = TransID;
@@ -81,9 +81,9 @@ BEGIN
         'IFNULL((SELECT LEAST(100, ROUND(100 * SUM(LEAST(i.QtyUM1, IM_fnQtyRS(i.RowID))) / NULLIF(SUM(i.QtyUM1), 0))) ',
         'FROM IM_tblRequireItem i WHERE i.MRowID = e.MRowID), 0) AS ProgrRS ',
         'FROM GA_tblEntry e JOIN IM_tblRequire q ON q.MRowID = e.MRowID LEFT JOIN CL_tblObjectList o ON o.ObjectID = e.ObjectID ',
-        'WHERE e.TransID = ? OR IFNULL(?, '''') = '''') R ', IFNULL(`Where`, ''), ' ORDER BY R.DocumentDate, R.DocumentID');
+        'WHERE e.TransID = ? OR q.TransIV = ? OR IFNULL(?, '''') = '''') R ', IFNULL(`Where`, ''), ' ORDER BY R.DocumentDate, R.DocumentID');
     PREPARE IM_stmt FROM @IM_sql;
-    EXECUTE IM_stmt USING @IM_TransID, @IM_TransID;
+    EXECUTE IM_stmt USING @IM_TransID, @IM_TransID, @IM_TransID;
     DEALLOCATE PREPARE IM_stmt;
 END //
 

@@ -81,9 +81,17 @@ BEGIN
     CALL MM_spProductF_GetRS(SessionID, 'IR', IsLoad);
 END //
 
+-- Listed (IsLoad 0) for OT's picker (OM_frmReturnGIS), each line with its requisition (ISID), line, item key and what is left.
 CREATE PROCEDURE MM_spProductF_GIS(IN SessionID VARCHAR(20), IN TransIV VARCHAR(10), IN MRowID VARCHAR(20), IN IsLoad BOOLEAN)
 BEGIN
-    CALL MM_spProductF_GetRS(SessionID, 'IS', IsLoad);
+    IF IFNULL(IsLoad, 0) THEN CALL MM_spProductF_GetRS(SessionID, 'IS', IsLoad);
+    ELSE
+        CALL MM_spRequire_Lines(SessionID, 'IS', 0);
+        SELECT g.*, g.RSID AS ISID, g.IRSRowID AS IRMRowID, '' AS MOfRowID, g.ViewM3ID AS ViewI3ID, g.QtyUM1 AS QtyUM1RM,
+               IFNULL(c.ItemName1, '') AS ItemName1, IFNULL(c.UMID1, '') AS UMID1
+          FROM MM_tmpGetRS g LEFT JOIN CL_tblItemList c ON c.ItemID = g.ItemID WHERE g.QtyUM1 > 0 ORDER BY g.RSID, g.iRow;
+        DROP TEMPORARY TABLE IF EXISTS MM_tmpGetRS;
+    END IF;
 END //
 
 DELIMITER ;

@@ -1,5 +1,5 @@
 -- The outsourcing documents' lists, find bars and line grids (OE/OI materials sent and taken back, OM materials moved between orders,
--- OF products received, OT products returned, OV outsourcing invoices, OF2OV the receipts' lines an invoice takes), on the columns their
+-- OF products received, OT products returned, OV outsourcing invoices, OF2OV the receipts' lines an invoice takes, IS2OT the requisitions' lines a return takes), on the columns their
 -- classes save and read (MM_clsMaterial, MM_clsMove, MM_clsProduct, OM_clsInvoice); 6 combo, 7 button, 10 search where the screen loads a list.
 INSERT INTO AP_tblFindBar (FindID, DataFind, DataField, DataType, DataCaption1, DataCaption2, DataFunc, iRow) VALUES
 ('OE', 'PeriodID', 'PeriodID', 4, N'Kỳ', 'Period', 'Like', 1),
@@ -55,7 +55,8 @@ INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly, IsCount, IsFilterRow, 
 ('OTV', N'Xuất trả lại hàng GC: dịch vụ', 0, 0, 0, 0, 1),
 ('OV', N'Hóa đơn gia công', 1, 1, 1, 0, 1),
 ('OVI', N'Hóa đơn gia công: chi tiết', 0, 0, 0, 0, 1),
-('OF2OV', N'Phiếu nhập hàng gia công: dòng lấy vào hóa đơn', 0, 0, 1, 0, 1);
+('OF2OV', N'Phiếu nhập hàng gia công: dòng lấy vào hóa đơn', 0, 0, 1, 0, 1),
+('IS2OT', N'Yêu cầu xuất kho: dòng lấy vào phiếu trả hàng gia công', 1, 0, 1, 0, 1);
 INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex, IsSum, IsAllowEdit, IsVisible) VALUES
 ('OE', 'MRowID', 'MRowID', N'MRowID', 80, 4, 0, '', 0, 0, 0, 0),
 ('OE', 'DocumentID', 'DocumentID', N'Số chứng từ', 80, 4, 0, '', 1, 0, 0, 1),
@@ -359,4 +360,15 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('OF2OV', 'AmtOfVat', 'AmtOfVat', N'Tiền thuế', 90, 2, 2, 'B', 11, 1, 1, 1),
 ('OF2OV', 'IsOT', 'IsOT', N'Trả lại', 80, 1, 5, '', 12, 0, 0, 1),
 ('OF2OV', 'Remark1', 'Remark1', N'Ghi chú', 80, 4, 7, '', 13, 0, 1, 1),
-('OF2OV', 'Remark2', 'Remark2', N'Ghi chú 2', 80, 4, 7, '', 14, 0, 1, 0);
+('OF2OV', 'Remark2', 'Remark2', N'Ghi chú 2', 80, 4, 7, '', 14, 0, 1, 0),
+('IS2OT', 'ISID', 'ISID', N'Yêu cầu', 100, 4, 0, '', 0, 0, 0, 1),
+('IS2OT', 'DocumentDate', 'DocumentDate', N'Ngày', 80, 3, 0, '', 1, 0, 0, 1),
+('IS2OT', 'MOID', 'MOID', N'Đơn gia công', 100, 4, 0, '', 2, 0, 0, 1),
+('IS2OT', 'ItemID', 'ItemID', N'Sản phẩm', 100, 4, 0, '', 3, 0, 0, 1),
+('IS2OT', 'ItemName1', 'ItemName1', N'Tên sản phẩm', 200, 4, 0, '', 4, 0, 0, 1),
+('IS2OT', 'ColorID', 'ColorID', N'Màu', 60, 4, 0, '', 5, 0, 0, 1),
+('IS2OT', 'SizeID', 'SizeID', N'Cỡ', 60, 4, 0, '', 6, 0, 0, 1),
+('IS2OT', 'UMID1', 'UMID1', N'ĐVT', 50, 4, 0, '', 7, 0, 0, 1),
+('IS2OT', 'QtyUM1RS', 'QtyUM1RS', N'SL yêu cầu', 90, 2, 0, 'N2', 8, 1, 0, 1),
+('IS2OT', 'QtyUM1DN', 'QtyUM1DN', N'SL đã xuất', 90, 2, 0, 'N2', 9, 1, 0, 1),
+('IS2OT', 'QtyUM1RM', 'QtyUM1RM', N'SL còn lại', 90, 2, 0, 'N2', 10, 1, 0, 1);
