@@ -557,29 +557,42 @@ Public Class OMTests
         Assert.Equal(Item & " 30", lines.GetRowCellValue(0, "FItemID") & " " & CDec(lines.GetRowCellValue(0, "QtyUM1")).ToString("0.##"))
     End Sub
 
-    ' OT's requisition picker: an issue requisition meant for OT (10 of the product on the vendor's order) is listed, its line is
-    ' picked, and the return takes the line and the order.
-    <Fact>
-    Public Sub Return_RequisitionPickerTakesTheRequisitionsLine()
+    ' A requisition of trans (approved, meant for the document code) of 10 of the product on the vendor's order, and a new document
+    ' code of the vendor whose picker box is opened with the dialog T; its list's first row and that row's line are picked. The
+    ' document shows the requisition, the order and the line taken.
+    Private Shared Sub Requisition(Of T As Form)(code As String, trans As String, box As String)
         Clear()
         Receipt()
-        Exec("DELETE FROM IM_tblRequireItem WHERE MRowID = 'T8IS9'")
-        Exec("DELETE FROM IM_tblRequire WHERE MRowID = 'T8IS9'")
-        Exec("INSERT INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, ObjectID, BranchID, TransID, iApp) VALUES ('T8IS9', 'T8IS-9', CURDATE(), '" & Vendor & "', '" & JS_BranchID & "', 'IS', 3)")
-        Exec("INSERT INTO IM_tblRequire (MRowID, TransIV) VALUES ('T8IS9', 'OT')")
-        Exec("INSERT INTO IM_tblRequireItem (RowID, MRowID, MOMRowID, ItemID, QtyUM1, StoreID) VALUES ('T8IS9I', 'T8IS9', 'T8OO1', '" & Item & "', 10, 'T8OK')")
-        Dim screen = Session.Open("OT")
+        Exec("DELETE FROM IM_tblRequireItem WHERE MRowID = 'T8RQ9'")
+        Exec("DELETE FROM IM_tblRequire WHERE MRowID = 'T8RQ9'")
+        Exec("INSERT INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, ObjectID, BranchID, TransID, iApp) VALUES ('T8RQ9', 'T8RQ-9', CURDATE(), '" & Vendor & "', '" & JS_BranchID & "', '" & trans & "', 3)")
+        Exec("INSERT INTO IM_tblRequire (MRowID, TransIV) VALUES ('T8RQ9', '" & code & "')")
+        Exec("INSERT INTO IM_tblRequireItem (RowID, MRowID, MOMRowID, ItemID, QtyUM1, StoreID) VALUES ('T8RQ9I', 'T8RQ9', 'T8OO1', '" & Item & "', 10, 'T8OK')")
+        Dim screen = Session.Open(code)
         Session.Press(screen, "btnAdd")
         Session.Enter(screen, "slkObjectID", Vendor)
-        Dim picker = Session.Find(Of DevExpress.XtraEditors.ButtonEdit)(screen, "txtISID")
-        OnDialog(Of Welvotro.OM.OM_frmReturnGIS)(Sub(f)
-                                                     Session.Find(Of GridView)(f, "dgvList").SelectRow(0)
-                                                     Session.Press(f, "btnGrid")
-                                                     Session.Find(Of GridView)(f, "dgvItem").SelectRow(0)
-                                                     Session.Press(f, "btnPivot")
-                                                 End Sub, Sub() picker.PerformClick(picker.Properties.Buttons(0)))
+        Session.Enter(screen, "cmbStageID", "T8OS")
+        Dim picker = Session.Find(Of DevExpress.XtraEditors.ButtonEdit)(screen, box)
+        OnDialog(Of T)(Sub(f)
+                           Session.Find(Of GridView)(f, "dgvList").SelectRow(0)
+                           Session.Press(f, "btnGrid")
+                           Session.Find(Of GridView)(f, "dgvItem").SelectRow(0)
+                           Session.Press(f, "btnPivot")
+                       End Sub, Sub() picker.PerformClick(picker.Properties.Buttons(0)))
         Dim lines = Session.Find(Of GridView)(screen, "dgvItemF")
-        Assert.Equal("T8IS-9 T8OO-1 " & Item & " 10", picker.Text & " " & Session.Find(Of Control)(screen, "txtMOID").Text & " " &
+        Assert.Equal("T8RQ-9 T8OO-1 " & Item & " 10", picker.Text & " " & Session.Find(Of Control)(screen, "txtMOID").Text & " " &
                      lines.GetRowCellValue(0, "FItemID") & " " & CDec(lines.GetRowCellValue(0, "QtyUM1")).ToString("0.##"))
+    End Sub
+
+    ' OT's picker of issue requisitions (IS) meant for OT.
+    <Fact>
+    Public Sub Return_RequisitionPickerTakesTheRequisitionsLine()
+        Requisition(Of Welvotro.OM.OM_frmReturnGIS)("OT", "IS", "txtISID")
+    End Sub
+
+    ' OF's picker of receive requisitions (IR) meant for OF.
+    <Fact>
+    Public Sub Product_RequisitionPickerTakesTheRequisitionsLine()
+        Requisition(Of Welvotro.MM.MM_frmProductGIR)("OF", "IR", "txtIRID")
     End Sub
 End Class

@@ -56,7 +56,7 @@ Public Class MM_frmProductGMO
                           " AND (M.ObjectID='" & Replace(ObjectID, "'", "''") & "')" &
                           " AND (M.IsWrap=" & If(IsWrap, 1, 0) & "))"
             Else
-                .Except = "((M.iApp>=3) AND (M.TransID='" & Replace(TransID1, "'", "''") & "'))"
+                .Except = "((R.iApp>=3) AND (R.TransID='" & Replace(TransID1, "'", "''") & "'))"
             End If
             .FindLoad(TransID1)
             .Find()
@@ -106,9 +106,9 @@ Public Class MM_frmProductGMO
                 If c.ColumnName = "SessionID" OrElse Not Row.Table.Columns.Contains(c.ColumnName) Then Continue For
                 If Not IsDBNull(Row.Item(c.ColumnName)) Then DtR.Item(c) = Row.Item(c.ColumnName)
             Next
-            ' The product line's key goes to ViewI3ID, as MM_frmMaterialCMO stores it.
-            If Row.Table.Columns.Contains("ViewF3ID") Then DtR.Item("ViewI3ID") = Row.Item("ViewF3ID")
-            MenuAllow.EntryID = JS_Funs.JS_IsNull(Row.Item(If(Row.Table.Columns.Contains("MOID"), "MOID", "DocumentID")), "")
+            ' The product line's key goes to ViewI3ID, as MM_frmMaterialCMO stores it; a requisition's line keys its item (ViewM3ID).
+            If Row.Table.Columns.Contains("ViewF3ID") Then DtR.Item("ViewI3ID") = Row.Item(If(Row.Table.Columns.Contains("ViewM3ID"), "ViewM3ID", "ViewF3ID"))
+            MenuAllow.EntryID = JS_Funs.JS_IsNull(Row.Item(If(Row.Table.Columns.Contains("RSID"), "RSID", If(Row.Table.Columns.Contains("MOID"), "MOID", "DocumentID"))), "")
         Next
         Return ItemList.DataSave()
     End Function

@@ -44,9 +44,10 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('MOTR', 'Track11', 'Track11', N'B11', 45, 1, 5, '', 20, 0, 0, 1, 1), ('MOTR', 'Track12', 'Track12', N'B12', 45, 1, 5, '', 21, 0, 0, 1, 1),
 ('MOTR', 'Track13', 'Track13', N'B13', 45, 1, 5, '', 22, 0, 0, 1, 1), ('MOTR', 'Track14', 'Track14', N'B14', 45, 1, 5, '', 23, 0, 0, 1, 1),
 ('MOTR', 'Track15', 'Track15', N'B15', 45, 1, 5, '', 24, 0, 0, 1, 1), ('MOTR', 'Remark', 'Remark', N'Ghi chú', 200, 4, 0, '', 25, 0, 0, 1, 1);
--- The order lines a product receipt takes (MM_frmProductGMO: MO2MF production, OO2MF outsourcing orders).
+-- The order lines a product receipt takes (MM_frmProductGMO: MO2MF production, OO2MF outsourcing orders, IR2MF receive requisitions).
 INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly, IsCount, IsFilterRow, IsGroupPanel, IsShowFooter) VALUES
-('MO2MF', N'Lệnh sản xuất: sản phẩm còn phải nhập', 1, 1, 1, 0, 1), ('OO2MF', N'Đơn gia công: sản phẩm còn phải nhập', 1, 1, 1, 0, 1);
+('MO2MF', N'Lệnh sản xuất: sản phẩm còn phải nhập', 1, 1, 1, 0, 1), ('OO2MF', N'Đơn gia công: sản phẩm còn phải nhập', 1, 1, 1, 0, 1),
+('IR2MF', N'Yêu cầu nhập kho: sản phẩm còn phải nhập', 1, 1, 1, 0, 1);
 INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex, ColBand, IsSum, IsAllowEdit, IsVisible) VALUES
 ('MO2MF', 'MOID', 'MOID', N'Lệnh SX/GC', 100, 4, 0, '', 0, 0, 0, 0, 1), ('MO2MF', 'OrderDate', 'OrderDate', N'Ngày lệnh', 80, 3, 0, '', 1, 0, 0, 0, 1),
 ('MO2MF', 'FItemID', 'FItemID', N'Sản phẩm', 100, 4, 0, '', 2, 0, 0, 0, 1), ('MO2MF', 'ItemName1', 'ItemName1', N'Tên sản phẩm', 200, 4, 0, '', 3, 0, 0, 0, 1),
@@ -57,7 +58,13 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('OO2MF', 'FItemID', 'FItemID', N'Sản phẩm', 100, 4, 0, '', 2, 0, 0, 0, 1), ('OO2MF', 'ItemName1', 'ItemName1', N'Tên sản phẩm', 200, 4, 0, '', 3, 0, 0, 0, 1),
 ('OO2MF', 'FColorID', 'FColorID', N'Màu', 60, 4, 0, '', 4, 0, 0, 0, 1), ('OO2MF', 'FSizeID', 'FSizeID', N'Cỡ', 60, 4, 0, '', 5, 0, 0, 0, 1),
 ('OO2MF', 'UMID1', 'UMID1', N'ĐVT', 50, 4, 0, '', 6, 0, 0, 0, 1), ('OO2MF', 'QtyUM1MO', 'QtyUM1MO', N'SL lệnh', 90, 2, 0, 'N2', 7, 0, 1, 0, 1),
-('OO2MF', 'QtyUM1MF', 'QtyUM1MF', N'SL đã nhập', 90, 2, 0, 'N2', 8, 0, 1, 0, 1), ('OO2MF', 'QtyUM1', 'QtyUM1', N'SL còn lại', 90, 2, 0, 'N2', 9, 0, 1, 0, 1);
+('OO2MF', 'QtyUM1MF', 'QtyUM1MF', N'SL đã nhập', 90, 2, 0, 'N2', 8, 0, 1, 0, 1), ('OO2MF', 'QtyUM1', 'QtyUM1', N'SL còn lại', 90, 2, 0, 'N2', 9, 0, 1, 0, 1),
+('IR2MF', 'RSID', 'RSID', N'Yêu cầu', 100, 4, 0, '', 0, 0, 0, 0, 1), ('IR2MF', 'DocumentDate', 'DocumentDate', N'Ngày', 80, 3, 0, '', 1, 0, 0, 0, 1),
+('IR2MF', 'MOID', 'MOID', N'Lệnh SX/GC', 100, 4, 0, '', 2, 0, 0, 0, 1), ('IR2MF', 'ItemID', 'ItemID', N'Sản phẩm', 100, 4, 0, '', 3, 0, 0, 0, 1),
+('IR2MF', 'ItemName1', 'ItemName1', N'Tên sản phẩm', 200, 4, 0, '', 4, 0, 0, 0, 1), ('IR2MF', 'ColorID', 'ColorID', N'Màu', 60, 4, 0, '', 5, 0, 0, 0, 1),
+('IR2MF', 'SizeID', 'SizeID', N'Cỡ', 60, 4, 0, '', 6, 0, 0, 0, 1), ('IR2MF', 'UMID1', 'UMID1', N'ĐVT', 50, 4, 0, '', 7, 0, 0, 0, 1),
+('IR2MF', 'QtyUM1RS', 'QtyUM1RS', N'SL yêu cầu', 90, 2, 0, 'N2', 8, 0, 1, 0, 1), ('IR2MF', 'QtyUM1DN', 'QtyUM1DN', N'SL đã nhập', 90, 2, 0, 'N2', 9, 0, 1, 0, 1),
+('IR2MF', 'QtyUM1', 'QtyUM1', N'SL còn lại', 90, 2, 0, 'N2', 10, 0, 1, 0, 1);
 -- The order lines an issue to or a return from orders takes (MM_frmMaterialGMO: MO2ME).
 INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly, IsCount, IsFilterRow, IsGroupPanel, IsShowFooter) VALUES
 ('MO2ME', N'Lệnh SX/GC: nguyên liệu còn phải xuất', 1, 1, 1, 0, 1);
