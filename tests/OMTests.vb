@@ -557,21 +557,23 @@ Public Class OMTests
         Assert.Equal(Item & " 30", lines.GetRowCellValue(0, "FItemID") & " " & CDec(lines.GetRowCellValue(0, "QtyUM1")).ToString("0.##"))
     End Sub
 
-    ' A requisition of trans (approved, meant for the document code) of 10 of the product on the vendor's order, and a new document
-    ' code of the vendor whose picker box is opened with the dialog T; its list's first row and that row's line are picked. The
-    ' document shows the requisition, the order and the line taken.
-    Private Shared Sub Requisition(Of T As Form)(code As String, trans As String, box As String)
+    ' A requisition of trans (approved, meant for the document code) of 10 of item on the vendor's order, and a new document code of
+    ' the vendor whose picker box is opened with the dialog T; its list's first row and that row's line are picked.
+    Private Shared Function Requisition(Of T As Form)(code As String, trans As String, box As String, item As String) As Form
         Clear()
         Receipt()
+        Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1, UMID, UMID1, Factor, Factor1, iItem, StoreID) VALUES ('T8OM', 'Vải thử', 'MET', 'MET', 1, 1, 2, 'T8OK')")
+        Exec("INSERT IGNORE INTO CL_tblItemIEMode (IEModeID, IEModeName1, iIEMode, TransID) VALUES ('T8OE', 'Gia công thử', 2, 'OE')")
         Exec("DELETE FROM IM_tblRequireItem WHERE MRowID = 'T8RQ9'")
         Exec("DELETE FROM IM_tblRequire WHERE MRowID = 'T8RQ9'")
         Exec("INSERT INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, ObjectID, BranchID, TransID, iApp) VALUES ('T8RQ9', 'T8RQ-9', CURDATE(), '" & Vendor & "', '" & JS_BranchID & "', '" & trans & "', 3)")
         Exec("INSERT INTO IM_tblRequire (MRowID, TransIV) VALUES ('T8RQ9', '" & code & "')")
-        Exec("INSERT INTO IM_tblRequireItem (RowID, MRowID, MOMRowID, ItemID, QtyUM1, StoreID) VALUES ('T8RQ9I', 'T8RQ9', 'T8OO1', '" & Item & "', 10, 'T8OK')")
+        Exec("INSERT INTO IM_tblRequireItem (RowID, MRowID, MOMRowID, ItemID, QtyUM1, StoreID) VALUES ('T8RQ9I', 'T8RQ9', 'T8OO1', '" & item & "', 10, 'T8OK')")
         Dim screen = Session.Open(code)
         Session.Press(screen, "btnAdd")
         Session.Enter(screen, "slkObjectID", Vendor)
         Session.Enter(screen, "cmbStageID", "T8OS")
+        If code = "OE" Then Session.Enter(screen, "cmbIEModeID", "T8OE")
         Dim picker = Session.Find(Of DevExpress.XtraEditors.ButtonEdit)(screen, box)
         OnDialog(Of T)(Sub(f)
                            Session.Find(Of GridView)(f, "dgvList").SelectRow(0)
@@ -579,20 +581,26 @@ Public Class OMTests
                            Session.Find(Of GridView)(f, "dgvItem").SelectRow(0)
                            Session.Press(f, "btnPivot")
                        End Sub, Sub() picker.PerformClick(picker.Properties.Buttons(0)))
+        Assert.Equal("T8RQ-9", picker.Text)
+        Return screen
+    End Function
+
+    ' OT's picker of issue requisitions (IS) and OF's of receive requisitions (IR) meant for them: the document takes the line and
+    ' its order.
+    <Theory>
+    <InlineData("OT", "IS", "txtISID")>
+    <InlineData("OF", "IR", "txtIRID")>
+    Public Sub Product_RequisitionPickerTakesTheRequisitionsLine(code As String, trans As String, box As String)
+        Dim screen = If(code = "OT", Requisition(Of Welvotro.OM.OM_frmReturnGIS)(code, trans, box, Item), Requisition(Of Welvotro.MM.MM_frmProductGIR)(code, trans, box, Item))
         Dim lines = Session.Find(Of GridView)(screen, "dgvItemF")
-        Assert.Equal("T8RQ-9 T8OO-1 " & Item & " 10", picker.Text & " " & Session.Find(Of Control)(screen, "txtMOID").Text & " " &
-                     lines.GetRowCellValue(0, "FItemID") & " " & CDec(lines.GetRowCellValue(0, "QtyUM1")).ToString("0.##"))
+        Assert.Equal("T8OO-1 " & Item & " 10", Session.Find(Of Control)(screen, "txtMOID").Text & " " & lines.GetRowCellValue(0, "FItemID") & " " &
+                     CDec(lines.GetRowCellValue(0, "QtyUM1")).ToString("0.##"))
     End Sub
 
-    ' OT's picker of issue requisitions (IS) meant for OT.
+    ' OE's picker of issue requisitions (IS) for the vendor: the material's line is taken.
     <Fact>
-    Public Sub Return_RequisitionPickerTakesTheRequisitionsLine()
-        Requisition(Of Welvotro.OM.OM_frmReturnGIS)("OT", "IS", "txtISID")
-    End Sub
-
-    ' OF's picker of receive requisitions (IR) meant for OF.
-    <Fact>
-    Public Sub Product_RequisitionPickerTakesTheRequisitionsLine()
-        Requisition(Of Welvotro.MM.MM_frmProductGIR)("OF", "IR", "txtIRID")
+    Public Sub Material_RequisitionPickerTakesTheRequisitionsLine()
+        Dim lines = Session.Find(Of GridView)(Requisition(Of Welvotro.MM.MM_frmMaterialGIS)("OE", "IS", "txtISID", "T8OM"), "dgvItem")
+        Assert.Equal("T8OM 10", lines.GetRowCellValue(0, "ItemID") & " " & CDec(lines.GetRowCellValue(0, "QtyUM1")).ToString("0.##"))
     End Sub
 End Class

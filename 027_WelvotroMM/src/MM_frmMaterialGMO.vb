@@ -79,6 +79,8 @@ Public Class MM_frmMaterialGMO
             ' Single quotes are doubled so the value stays inside the SQL string literal.
             .Except = .Except & " AND (M.TransID='" & Replace(TransID1, "'", "''") & "')"
             .Except = .Except & " AND (M.ObjectID='" & Replace(ObjectID, "'", "''") & "'))"
+            ' Requisitions come from IM_spRequire_Find, whose rows go by the alias R.
+            If IsRequire Then .Except = .Except.Replace("(M.", "(R.")
 
             .FindLoad(TransID1)
             .Find()
