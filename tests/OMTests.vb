@@ -603,4 +603,29 @@ Public Class OMTests
         Dim lines = Session.Find(Of GridView)(Requisition(Of Welvotro.MM.MM_frmMaterialGIS)("OE", "IS", "txtISID", "T8OM"), "dgvItem")
         Assert.Equal("T8OM 10", lines.GetRowCellValue(0, "ItemID") & " " & CDec(lines.GetRowCellValue(0, "QtyUM1")).ToString("0.##"))
     End Sub
+
+    ' OO's picker of outsourcing requirements (OR): the vendor's approved requirement of 30 of the product at the order's stage is
+    ' listed, its line picked, and the order takes it.
+    <Fact>
+    Public Sub Order_RequirementPickerTakesTheRequirementsLine()
+        Clear()
+        Exec("UPDATE CL_tblItemList SET StageID = 'T8OS' WHERE ItemID = '" & Item & "'")
+        Exec("DELETE FROM MM_tblRequireItem WHERE MRowID = 'T8OR9'")
+        Exec("DELETE FROM MM_tblRequire WHERE MRowID = 'T8OR9'")
+        Exec("INSERT INTO MM_tblRequire (MRowID, RequireID, RequireDate, Memo1, StageID, ObjectID, BranchID, TransID, iApp, iClosed) VALUES ('T8OR9', 'T8OR-9', CURDATE(), 'Thử', 'T8OS', '" & Vendor & "', '" & JS_BranchID & "', 'OR', 3, 0)")
+        Exec("INSERT INTO MM_tblRequireItem (RowID, MRowID, FItemID, QtyUM1, StoreID) VALUES ('T8OR9I', 'T8OR9', '" & Item & "', 30, 'T8OK')")
+        Dim screen = Session.Open("OO")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "slkObjectID", Vendor)
+        Session.Enter(screen, "cmbStageID", "T8OS")
+        Dim picker = Session.Find(Of DevExpress.XtraEditors.ButtonEdit)(screen, "txtMRID")
+        OnDialog(Of Welvotro.MM.MM_frmOrderGMR)(Sub(f)
+                                                    Session.Find(Of GridView)(f, "dgvList").SelectRow(0)
+                                                    Session.Press(f, "btnGrid")
+                                                    Session.Find(Of GridView)(f, "dgvItem").SelectRow(0)
+                                                    Session.Press(f, "btnPivot")
+                                                End Sub, Sub() picker.PerformClick(picker.Properties.Buttons(0)))
+        Dim lines = Session.Find(Of GridView)(screen, "dgbItemF")
+        Assert.Equal("T8OR-9 " & Item & " 30", picker.Text & " " & lines.GetRowCellValue(0, "FItemID") & " " & CDec(lines.GetRowCellValue(0, "QtyUM1")).ToString("0.##"))
+    End Sub
 End Class
