@@ -563,7 +563,7 @@ Public Class OMTests
         Clear()
         Receipt()
         Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1, UMID, UMID1, Factor, Factor1, iItem, StoreID) VALUES ('T8OM', 'Vải thử', 'MET', 'MET', 1, 1, 2, 'T8OK')")
-        Exec("INSERT IGNORE INTO CL_tblItemIEMode (IEModeID, IEModeName1, iIEMode, TransID) VALUES ('T8OE', 'Gia công thử', 2, 'OE')")
+        Exec("INSERT IGNORE INTO CL_tblItemIEMode (IEModeID, IEModeName1, iIEMode, TransID) VALUES ('T8OE', 'Gia công thử', 2, 'OE'), ('T8OI', 'Gia công thử', 1, 'OI')")
         Exec("DELETE FROM IM_tblRequireItem WHERE MRowID = 'T8RQ9'")
         Exec("DELETE FROM IM_tblRequire WHERE MRowID = 'T8RQ9'")
         Exec("INSERT INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, ObjectID, BranchID, TransID, iApp) VALUES ('T8RQ9', 'T8RQ-9', CURDATE(), '" & Vendor & "', '" & JS_BranchID & "', '" & trans & "', 3)")
@@ -573,7 +573,7 @@ Public Class OMTests
         Session.Press(screen, "btnAdd")
         Session.Enter(screen, "slkObjectID", Vendor)
         Session.Enter(screen, "cmbStageID", "T8OS")
-        If code = "OE" Then Session.Enter(screen, "cmbIEModeID", "T8OE")
+        If code = "OE" OrElse code = "OI" Then Session.Enter(screen, "cmbIEModeID", "T8" & code)
         Dim picker = Session.Find(Of DevExpress.XtraEditors.ButtonEdit)(screen, box)
         OnDialog(Of T)(Sub(f)
                            Session.Find(Of GridView)(f, "dgvList").SelectRow(0)
@@ -597,10 +597,13 @@ Public Class OMTests
                      CDec(lines.GetRowCellValue(0, "QtyUM1")).ToString("0.##"))
     End Sub
 
-    ' OE's picker of issue requisitions (IS) for the vendor: the material's line is taken.
-    <Fact>
-    Public Sub Material_RequisitionPickerTakesTheRequisitionsLine()
-        Dim lines = Session.Find(Of GridView)(Requisition(Of Welvotro.MM.MM_frmMaterialGIS)("OE", "IS", "txtISID", "T8OM"), "dgvItem")
+    ' OE's picker of issue requisitions (IS) and OI's of receive requisitions (IR) for the vendor: the material's line is taken.
+    <Theory>
+    <InlineData("OE", "IS", "txtISID")>
+    <InlineData("OI", "IR", "txtIRID")>
+    Public Sub Material_RequisitionPickerTakesTheRequisitionsLine(code As String, trans As String, box As String)
+        Dim screen = If(code = "OE", Requisition(Of Welvotro.MM.MM_frmMaterialGIS)(code, trans, box, "T8OM"), Requisition(Of Welvotro.MM.MM_frmMaterialGIR)(code, trans, box, "T8OM"))
+        Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
         Assert.Equal("T8OM 10", lines.GetRowCellValue(0, "ItemID") & " " & CDec(lines.GetRowCellValue(0, "QtyUM1")).ToString("0.##"))
     End Sub
 
