@@ -556,4 +556,79 @@ Public Class OMTests
         lines = Session.Find(Of GridView)(reopened, "dgbItem")
         Assert.Equal(Item & " 30", lines.GetRowCellValue(0, "FItemID") & " " & CDec(lines.GetRowCellValue(0, "QtyUM1")).ToString("0.##"))
     End Sub
+
+    ' A requisition of trans (approved, meant for the document code) of 10 of item on the vendor's order, and a new document code of
+    ' the vendor whose picker box is opened with the dialog T; its list's first row and that row's line are picked.
+    Private Shared Function Requisition(Of T As Form)(code As String, trans As String, box As String, item As String) As Form
+        Clear()
+        Receipt()
+        Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1, UMID, UMID1, Factor, Factor1, iItem, StoreID) VALUES ('T8OM', 'Vải thử', 'MET', 'MET', 1, 1, 2, 'T8OK')")
+        Exec("INSERT IGNORE INTO CL_tblItemIEMode (IEModeID, IEModeName1, iIEMode, TransID) VALUES ('T8OE', 'Gia công thử', 2, 'OE'), ('T8OI', 'Gia công thử', 1, 'OI')")
+        Exec("DELETE FROM IM_tblRequireItem WHERE MRowID = 'T8RQ9'")
+        Exec("DELETE FROM IM_tblRequire WHERE MRowID = 'T8RQ9'")
+        Exec("INSERT INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, ObjectID, BranchID, TransID, iApp) VALUES ('T8RQ9', 'T8RQ-9', CURDATE(), '" & Vendor & "', '" & JS_BranchID & "', '" & trans & "', 3)")
+        Exec("INSERT INTO IM_tblRequire (MRowID, TransIV) VALUES ('T8RQ9', '" & code & "')")
+        Exec("INSERT INTO IM_tblRequireItem (RowID, MRowID, MOMRowID, ItemID, QtyUM1, StoreID) VALUES ('T8RQ9I', 'T8RQ9', 'T8OO1', '" & item & "', 10, 'T8OK')")
+        Dim screen = Session.Open(code)
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "slkObjectID", Vendor)
+        Session.Enter(screen, "cmbStageID", "T8OS")
+        If code = "OE" OrElse code = "OI" Then Session.Enter(screen, "cmbIEModeID", "T8" & code)
+        Dim picker = Session.Find(Of DevExpress.XtraEditors.ButtonEdit)(screen, box)
+        OnDialog(Of T)(Sub(f)
+                           Session.Find(Of GridView)(f, "dgvList").SelectRow(0)
+                           Session.Press(f, "btnGrid")
+                           Session.Find(Of GridView)(f, "dgvItem").SelectRow(0)
+                           Session.Press(f, "btnPivot")
+                       End Sub, Sub() picker.PerformClick(picker.Properties.Buttons(0)))
+        Assert.Equal("T8RQ-9", picker.Text)
+        Return screen
+    End Function
+
+    ' OT's picker of issue requisitions (IS) and OF's of receive requisitions (IR) meant for them: the document takes the line and
+    ' its order.
+    <Theory>
+    <InlineData("OT", "IS", "txtISID")>
+    <InlineData("OF", "IR", "txtIRID")>
+    Public Sub Product_RequisitionPickerTakesTheRequisitionsLine(code As String, trans As String, box As String)
+        Dim screen = If(code = "OT", Requisition(Of Welvotro.OM.OM_frmReturnGIS)(code, trans, box, Item), Requisition(Of Welvotro.MM.MM_frmProductGIR)(code, trans, box, Item))
+        Dim lines = Session.Find(Of GridView)(screen, "dgvItemF")
+        Assert.Equal("T8OO-1 " & Item & " 10", Session.Find(Of Control)(screen, "txtMOID").Text & " " & lines.GetRowCellValue(0, "FItemID") & " " &
+                     CDec(lines.GetRowCellValue(0, "QtyUM1")).ToString("0.##"))
+    End Sub
+
+    ' OE's picker of issue requisitions (IS) and OI's of receive requisitions (IR) for the vendor: the material's line is taken.
+    <Theory>
+    <InlineData("OE", "IS", "txtISID")>
+    <InlineData("OI", "IR", "txtIRID")>
+    Public Sub Material_RequisitionPickerTakesTheRequisitionsLine(code As String, trans As String, box As String)
+        Dim screen = If(code = "OE", Requisition(Of Welvotro.MM.MM_frmMaterialGIS)(code, trans, box, "T8OM"), Requisition(Of Welvotro.MM.MM_frmMaterialGIR)(code, trans, box, "T8OM"))
+        Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
+        Assert.Equal("T8OM 10", lines.GetRowCellValue(0, "ItemID") & " " & CDec(lines.GetRowCellValue(0, "QtyUM1")).ToString("0.##"))
+    End Sub
+
+    ' OO's picker of outsourcing requirements (OR): the vendor's approved requirement of 30 of the product at the order's stage is
+    ' listed, its line picked, and the order takes it.
+    <Fact>
+    Public Sub Order_RequirementPickerTakesTheRequirementsLine()
+        Clear()
+        Exec("UPDATE CL_tblItemList SET StageID = 'T8OS' WHERE ItemID = '" & Item & "'")
+        Exec("DELETE FROM MM_tblRequireItem WHERE MRowID = 'T8OR9'")
+        Exec("DELETE FROM MM_tblRequire WHERE MRowID = 'T8OR9'")
+        Exec("INSERT INTO MM_tblRequire (MRowID, RequireID, RequireDate, Memo1, StageID, ObjectID, BranchID, TransID, iApp, iClosed) VALUES ('T8OR9', 'T8OR-9', CURDATE(), 'Thử', 'T8OS', '" & Vendor & "', '" & JS_BranchID & "', 'OR', 3, 0)")
+        Exec("INSERT INTO MM_tblRequireItem (RowID, MRowID, FItemID, QtyUM1, StoreID) VALUES ('T8OR9I', 'T8OR9', '" & Item & "', 30, 'T8OK')")
+        Dim screen = Session.Open("OO")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "slkObjectID", Vendor)
+        Session.Enter(screen, "cmbStageID", "T8OS")
+        Dim picker = Session.Find(Of DevExpress.XtraEditors.ButtonEdit)(screen, "txtMRID")
+        OnDialog(Of Welvotro.MM.MM_frmOrderGMR)(Sub(f)
+                                                    Session.Find(Of GridView)(f, "dgvList").SelectRow(0)
+                                                    Session.Press(f, "btnGrid")
+                                                    Session.Find(Of GridView)(f, "dgvItem").SelectRow(0)
+                                                    Session.Press(f, "btnPivot")
+                                                End Sub, Sub() picker.PerformClick(picker.Properties.Buttons(0)))
+        Dim lines = Session.Find(Of GridView)(screen, "dgbItemF")
+        Assert.Equal("T8OR-9 " & Item & " 30", picker.Text & " " & lines.GetRowCellValue(0, "FItemID") & " " & CDec(lines.GetRowCellValue(0, "QtyUM1")).ToString("0.##"))
+    End Sub
 End Class
