@@ -538,6 +538,58 @@ Public Class MMTests
         Exec("DELETE FROM MM_tblCapacity WHERE MachineID = 'T38A'")
     End Sub
 
+    ' MMC's standard of the machine categories (its tools' dialog): a category's output an hour changed and saved is kept.
+    <Fact>
+    Public Sub CapacityCate_SavesACategorysOutputAnHour()
+        Machines()
+        Exec("REPLACE INTO MM_tblCapacityCate (MacCateID, ItemPlanID, PlanHourStd, PlanMonDay) VALUES ('T38C', 'T38K', 12, 20)")
+        Dim screen = Session.Open("MMC")
+        Session.Press(screen, "btnTools")
+        OnDialog(Of MM.MM_frmCapacityCate)(Sub() Session.Press(screen, "btnMacCate"), Sub(f)
+                                                                                        Session.Press(f, "btnEdit")
+                                                                                        CType(Member(f, "ListData"), DataTable).Rows.Cast(Of DataRow).Single(Function(r) CStr(r("MacCateID")) = "T38C")("PlanHourStd") = 15D
+                                                                                        Session.Press(f, "btnSave")
+                                                                                        f.DialogResult = DialogResult.Abort
+                                                                                    End Sub)
+        Assert.Equal({"15.0000"}, Rows("SELECT PlanHourStd FROM MM_tblCapacityCate WHERE MacCateID = 'T38C'"))
+        Exec("DELETE FROM MM_tblCapacityCate WHERE MacCateID = 'T38C'")
+    End Sub
+
+    ' MO's and MR's sales order pickers (their tools' "from the sales order"): of the sales order's lines they offer those of the
+    ' document's stage, and the line picked comes in as the document's product line.
+    <Theory>
+    <InlineData("MO", "btnCSO", "dgvItemF")>
+    <InlineData("MR", "btnSO", "dgvItem")>
+    Public Sub SalesOrderPicker_OffersTheStagesLinesAndTheDocumentTakesThem(code As String, button As String, grid As String)
+        Items()
+        Exec("INSERT IGNORE INTO CL_tblPMStage (StageID, StageName1) VALUES ('T38S1', 'Cắt thử')")
+        Exec("UPDATE CL_tblItemList SET StageID = IF(ItemID = '" & Product & "', 'T38S1', 'T38S2') WHERE ItemID IN ('" & Product & "', '" & Material & "')")
+        Exec("REPLACE INTO SM_tblOrder (MRowID, OrderID, OrderDate) VALUES ('T38SO', 'T38SO-1', CURDATE())")
+        Exec("REPLACE INTO SM_tblOrderItem (RowID, MRowID, ItemID, ColorID, SizeID, QtyUM1, DevDate) VALUES ('T38SD1', 'T38SO', '" & Product & "', '', '', 30, CURDATE()), ('T38SD2', 'T38SO', '" & Material & "', '', '', 20, CURDATE())")
+        Dim screen = Session.Open(code)
+        Session.Press(Session.Find(Of Control)(screen, "JS_ActionBar1"), "btnAdd")
+        Session.Enter(screen, "cmbStageID", "T38S1")
+        Dim direct = Welvotro.AP.AP_Shared.SetupMM.IsDirectSO
+        Welvotro.AP.AP_Shared.SetupMM.IsDirectSO = True
+        Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabDetail")
+        tabs.GetType().GetMethod("RaiseHeaderButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(tabs, {tabs.CustomHeaderButtons.Cast(Of Object).Single(Function(b) "Tool".Equals(CObj(b).Tag))})
+        Dim pick As Action(Of Form) = Sub(f)
+                                          Session.Enter(f, "txtSOID", "T38SO-1")
+                                          Session.Press(f, "btnCalc")
+                                          Dim offered = Session.Find(Of GridView)(f, "dgvItem")
+                                          Assert.Equal({Product}, Enumerable.Range(0, offered.RowCount).Select(Function(i) CStr(offered.GetRowCellValue(i, "ItemID"))))
+                                          offered.SelectRow(0)
+                                          Session.Press(f, "btnOK")
+                                      End Sub
+        Try
+            If code = "MO" Then OnDialog(Of MM.MM_frmOrderGSO)(Sub() Session.Press(screen, button), pick) Else OnDialog(Of MM.MM_frmRequireGSO)(Sub() Session.Press(screen, button), pick)
+        Finally
+            Welvotro.AP.AP_Shared.SetupMM.IsDirectSO = direct
+        End Try
+        Dim lines = Session.Find(Of GridView)(screen, grid)
+        Assert.Equal({Product & "|30"}, Enumerable.Range(0, lines.RowCount).Select(Function(i) lines.GetRowCellValue(i, "FItemID") & "|" & CDec(lines.GetRowCellValue(i, "QtyUM1")).ToString("0")))
+    End Sub
+
     ' MNE: a norm's material line found, edited in the grid and saved; reopened, the line has its new quantity.
     <Fact>
     Public Sub NormEdit_SavesAMaterialLinesQuantityAndItComesBackOnReopen()

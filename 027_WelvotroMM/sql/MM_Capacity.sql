@@ -127,7 +127,7 @@ END //
 CREATE PROCEDURE MM_spCapacityCate_Load()
 BEGIN
     SELECT k.MacCateID, IFNULL(g.MacCateName1, '') AS MacCateName1, k.ItemPlanID, IFNULL(p.ItemPlanName1, '') AS ItemPlanName1,
-           IFNULL(p.UMID, '') AS UMID, k.PlanHourStd, k.PlanMonDay
+           IFNULL(p.UMID, '') AS UMID, IFNULL(p.UMID, '') AS UMIDI, k.PlanHourStd, k.PlanMonDay
       FROM MM_tblCapacityCate k LEFT JOIN EM_tblCategory g ON g.MacCateID = k.MacCateID LEFT JOIN CL_tblItemPlan p ON p.ItemPlanID = k.ItemPlanID
      ORDER BY k.MacCateID, k.ItemPlanID;
 END //

@@ -55,7 +55,7 @@ CREATE PROCEDURE MM_spOrderF_SO1(IN SOID VARCHAR(50))
 BEGIN
     SELECT o.OrderID AS SOID, o.MRowID AS SOMRowID, d.RowID AS SODRowID, d.ItemID, IFNULL(c.ItemName1, '') AS ItemName1, d.ColorID, d.SizeID,
            IFNULL(c.UMID1, '') AS UMID1, d.DevDate, d.QtyUM1, q.QtyUM1MO, d.QtyUM1 - q.QtyUM1MO AS QtyUM1RM,
-           CONCAT(d.ItemID, '|', d.ColorID, '|', d.SizeID) AS ViewI3ID
+           CONCAT(d.ItemID, '|', d.ColorID, '|', d.SizeID) AS ViewI3ID, IFNULL(c.StageID, '') AS StageID
       FROM SM_tblOrderItem d JOIN SM_tblOrder o ON o.MRowID = d.MRowID
       JOIN (SELECT x.RowID, (SELECT IFNULL(SUM(f.QtyUM1), 0) FROM MM_tblOrderF f WHERE f.SODRowID = x.RowID AND f.IsScrap = 0) AS QtyUM1MO
               FROM SM_tblOrderItem x) q ON q.RowID = d.RowID

@@ -56,7 +56,7 @@ CREATE PROCEDURE MM_spRequireItem_SO1(IN SOID VARCHAR(50))
 BEGIN
     SELECT o.OrderID AS SOID, o.MRowID AS SOMRowID, d.RowID AS SODRowID, d.ItemID, IFNULL(c.ItemName1, '') AS ItemName1, d.ColorID, d.SizeID,
            IFNULL(c.UMID1, '') AS UMID1, d.DevDate, d.QtyUM1, q.QtyUM1MR, d.QtyUM1 - q.QtyUM1MR AS QtyUM1RM,
-           CONCAT(d.ItemID, '|', d.ColorID, '|', d.SizeID) AS ViewI3ID
+           CONCAT(d.ItemID, '|', d.ColorID, '|', d.SizeID) AS ViewI3ID, IFNULL(c.StageID, '') AS StageID
       FROM SM_tblOrderItem d JOIN SM_tblOrder o ON o.MRowID = d.MRowID
       JOIN (SELECT x.RowID, (SELECT IFNULL(SUM(i.QtyUM1), 0) FROM MM_tblRequireItem i WHERE i.SODRowID = x.RowID) AS QtyUM1MR
               FROM SM_tblOrderItem x) q ON q.RowID = d.RowID
