@@ -649,6 +649,36 @@ Public Class MMTests
         Exec("DELETE FROM MM_tblOrder WHERE MRowID IN ('T38O21', 'T38O22')")
     End Sub
 
+    ' MW's order picker (its tools' order number button): of an order's two products, the one ticked comes in as the statistic's line.
+    <Fact>
+    Public Sub Statistic_OrderPickerTakesOnlyTheTickedProduct()
+        Machines()
+        Exec("UPDATE EM_tblCategory SET IsCap = 1 WHERE MacCateID = 'T38C'")
+        Exec("INSERT INTO CL_tblObjectList (ObjectID, ObjectName1, IsDepartment) VALUES ('T38W', 'Xưởng thống kê', 1) ON DUPLICATE KEY UPDATE IsDepartment = 1")
+        Exec("REPLACE INTO HT_tblShiftList (ShiftID, ShiftName1, ShiftHour, iShift) VALUES ('T38S', 'Ca thử', 8, 1)")
+        Exec("REPLACE INTO MM_tblOrder (MRowID, OrderID, OrderDate, ObjectID, BranchID, TransID, iApp) VALUES ('T38O23', 'T38O-23', CURDATE(), 'T38W', '" & JS_BranchID & "', 'MO', 3)")
+        Exec("REPLACE INTO MM_tblOrderF (RowID, MRowID, FItemID, QtyUM1, iRow) VALUES ('T38F23', 'T38O23', '" & Product & "', 40, 1), ('T38F24', 'T38O23', '" & Material & "', 25, 2)")
+        Dim screen = Session.Open("MW")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "cmbObjectID", "T38W")
+        Session.Enter(screen, "cmbMachineID", "T38A")
+        Session.Enter(screen, "cmbShiftID", "T38S")
+        Session.Find(Of DevExpress.Utils.FlyoutPanel)(screen, "flpTools").ShowPopup()
+        Dim box = Session.Find(Of DevExpress.XtraEditors.ButtonEdit)(screen, "txtMOID")
+        OnDialog(Of MM.MM_frmStatisticGMO)(Sub() box.PerformClick(box.Properties.Buttons(0)), Sub(f)
+                                                                                                 Dim orders = Session.Find(Of GridView)(f, "dgvList")
+                                                                                                 orders.SelectRow(Enumerable.Range(0, orders.RowCount).Single(Function(i) CStr(orders.GetRowCellValue(i, "OrderID")) = "T38O-23"))
+                                                                                                 Session.Press(f, "btnGrid")
+                                                                                                 Dim products = Session.Find(Of GridView)(f, "dgvItem")
+                                                                                                 products.SelectRow(Enumerable.Range(0, products.RowCount).Single(Function(i) CStr(products.GetRowCellValue(i, "ItemID")) = Product))
+                                                                                                 Session.Press(f, "btnPivot")
+                                                                                             End Sub)
+        Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
+        Assert.Equal({Product & "|40"}, Enumerable.Range(0, lines.RowCount).Select(Function(i) lines.GetRowCellValue(i, "ItemID") & "|" & CDec(lines.GetRowCellValue(i, "QtyUM1")).ToString("0")))
+        Exec("DELETE FROM MM_tblOrderF WHERE MRowID = 'T38O23'")
+        Exec("DELETE FROM MM_tblOrder WHERE MRowID = 'T38O23'")
+    End Sub
+
     ' The capacity reports over the 6 working days from today, 30 laid on machine A on a working day: what is left of the category's
     ' 120 a day (MM56) and of machine A's 80 a day (MM57).
     <Theory>

@@ -147,7 +147,7 @@ BEGIN
 END //
 
 -- The products still to make of the production orders (MO) open on Date (of ObjectID when given), less what statistics recorded: of the
--- orders picked under SessionID (CZ_tblSelectedList), or when IsLoad of order number SessionID or the orders of the lines picked (CZ_tblItemList).
+-- orders picked under SessionID (CZ_tblSelectedList), or when IsLoad of order number SessionID or the lines picked (CZ_tblItemList).
 CREATE PROCEDURE MM_spStatisticItem_GMO(IN SessionID VARCHAR(20), IN `Date` DATE, IN ObjectID VARCHAR(50), IN IsGroup BOOLEAN, IN IsLoad BOOLEAN)
 BEGIN
     SELECT '' AS RowID, f.StoreID, f.AbcID, f.LotID, '' AS LotNo, '' AS StepID, IFNULL(c.UMID1, '') AS UMID, 0 AS QtyUM,
@@ -162,7 +162,8 @@ BEGIN
       FROM MM_tblOrder o JOIN MM_tblOrderF f ON f.MRowID = o.MRowID LEFT JOIN CL_tblItemList c ON c.ItemID = f.FItemID
      WHERE o.TransID = 'MO' AND o.OrderDate <= IFNULL(`Date`, CURDATE()) AND (IFNULL(ObjectID, '') = '' OR o.ObjectID = ObjectID)
        AND (o.MRowID IN (SELECT l.MRowID FROM CZ_tblSelectedList l WHERE l.SessionID = SessionID AND NOT IFNULL(IsLoad, 0))
-            OR (IFNULL(IsLoad, 0) AND (o.OrderID = SessionID OR o.MRowID IN (SELECT z.MOMRowID FROM CZ_tblItemList z WHERE z.SessionID = SessionID))))
+            OR (IFNULL(IsLoad, 0) AND (o.OrderID = SessionID OR EXISTS (SELECT 1 FROM CZ_tblItemList z WHERE z.SessionID = SessionID
+                AND z.MOMRowID = o.MRowID AND z.ItemID = f.FItemID AND z.ColorID = f.FColorID AND z.SizeID = f.FSizeID))))
      ORDER BY o.OrderID, f.iRow;
 END //
 
