@@ -590,6 +590,36 @@ Public Class MMTests
         Assert.Equal({Product & "|30"}, Enumerable.Range(0, lines.RowCount).Select(Function(i) lines.GetRowCellValue(i, "FItemID") & "|" & CDec(lines.GetRowCellValue(i, "QtyUM1")).ToString("0")))
     End Sub
 
+    ' MO's and MR's plan pickers (their tools' plan number button): the approved plan is listed, its line still to take is offered, and
+    ' the line ticked comes in as the document's product line.
+    <Theory>
+    <InlineData("MO", "dgvItemF")>
+    <InlineData("MR", "dgvItem")>
+    Public Sub PlanPicker_ListsTheApprovedPlanAndTheDocumentTakesItsLine(code As String, grid As String)
+        Items()
+        Exec("REPLACE INTO MM_tblMaster (MRowID, MasterID, MasterDate, BranchID, iApp) VALUES ('T38PG', 'T38P-G', CURDATE(), '" & JS_BranchID & "', 3)")
+        Exec("REPLACE INTO MM_tblMasterR (RowID, MRowID, ItemID, QtyUM1, DevDate) VALUES ('T38RG', 'T38PG', '" & Product & "', 50, CURDATE())")
+        Dim screen = Session.Open(code)
+        Session.Press(Session.Find(Of Control)(screen, "JS_ActionBar1"), "btnAdd")
+        Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabDetail")
+        tabs.GetType().GetMethod("RaiseHeaderButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(tabs, {tabs.CustomHeaderButtons.Cast(Of Object).Single(Function(b) "Tool".Equals(CObj(b).Tag))})
+        Dim box = Session.Find(Of DevExpress.XtraEditors.ButtonEdit)(screen, "txtMPID")
+        Dim pick As Action(Of Form) = Sub(f)
+                                          Dim plans = Session.Find(Of GridView)(f, "dgvList")
+                                          plans.SelectRow(Enumerable.Range(0, plans.RowCount).Single(Function(i) CStr(plans.GetRowCellValue(i, "MasterID")) = "T38P-G"))
+                                          Session.Press(f, "btnGrid")
+                                          Session.Find(Of JS_GridBanded)(f, "dgvItem").CheckSelection.SelectRow(0, True)
+                                          Session.Press(f, "btnPivot")
+                                      End Sub
+        Try
+            If code = "MO" Then OnDialog(Of MM.MM_frmOrderGMP)(Sub() box.PerformClick(box.Properties.Buttons(0)), pick) Else OnDialog(Of MM.MM_frmRequireGMP)(Sub() box.PerformClick(box.Properties.Buttons(0)), pick)
+        Finally
+            Exec("CALL MM_spMaster_Del('T38PG')")
+        End Try
+        Dim lines = Session.Find(Of GridView)(screen, grid)
+        Assert.Equal({Product & "|50"}, Enumerable.Range(0, lines.RowCount).Select(Function(i) lines.GetRowCellValue(i, "FItemID") & "|" & CDec(lines.GetRowCellValue(i, "QtyUM1")).ToString("0")))
+    End Sub
+
     ' MNE: a norm's material line found, edited in the grid and saved; reopened, the line has its new quantity.
     <Fact>
     Public Sub NormEdit_SavesAMaterialLinesQuantityAndItComesBackOnReopen()

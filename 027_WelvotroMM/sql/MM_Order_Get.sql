@@ -41,7 +41,7 @@ BEGIN
      GROUP BY p.MasterID, p.MasterDate, r.MRowID, r.SOMRowID, r.SODRowID, r.ItemID, r.ColorID, r.SizeID, r.VerID, r.DevDate;
     UPDATE MM_tmpGetOF g SET g.QtyUM1 = g.QtyUM1MP - g.QtyUM1MO;
     IF NOT IFNULL(IsLoad, 0) THEN
-        SELECT g.*, IFNULL(c.ItemName1, '') AS ItemName1, IFNULL(c.UMID1, '') AS UMID1, IFNULL(c.StageID, '') AS StageID
+        SELECT g.*, g.QtyUM1 AS QtyUM1RM, IFNULL(c.ItemName1, '') AS ItemName1, IFNULL(c.UMID1, '') AS UMID1, IFNULL(c.StageID, '') AS StageID
           FROM MM_tmpGetOF g LEFT JOIN CL_tblItemList c ON c.ItemID = g.FItemID
          WHERE g.QtyUM1 > 0 ORDER BY g.MPID, g.FItemID, g.FColorID, g.FSizeID;
         DROP TEMPORARY TABLE IF EXISTS MM_tmpGetOF;

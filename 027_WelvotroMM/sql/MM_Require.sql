@@ -61,18 +61,17 @@ ALTER TABLE MM_tmpRequireItem DROP PRIMARY KEY, ADD SessionID VARCHAR(20) NOT NU
 
 DELIMITER //
 
--- The requirements of TransID that Where (alias M) selects.
+-- The requirements that Where (alias M) selects; the lists name the kind (MR, OR) in their Except.
 CREATE PROCEDURE MM_spRequire_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
-    SET @MM_TransID = TransID;
     SET @MM_sql = CONCAT('SELECT M.* FROM (SELECT r.MRowID, r.RequireID, r.RequireDate, r.Memo1, r.Memo2, r.StageID, r.ObjectID, ',
         'IFNULL(o.ObjectName1, '''') AS ObjectName1, r.BranchID, r.TransID, r.DevShipper, r.DevReceiver, r.DevDriver, r.DevAddr, ',
         'r.DevTel, r.DevMobile, r.IsWrap, r.iApp, r.iClosed, r.iColor, r.iSource, 0 AS ProcPer, 0 AS ProgrMR, ',
         'DATE_FORMAT(r.RequireDate, ''%Y/%m'') AS PeriodID, r.CreatorID, r.CreatedDate ',
-        'FROM MM_tblRequire r LEFT JOIN CL_tblObjectList o ON o.ObjectID = r.ObjectID WHERE r.TransID = ?) M ',
+        'FROM MM_tblRequire r LEFT JOIN CL_tblObjectList o ON o.ObjectID = r.ObjectID) M ',
         IFNULL(`Where`, ''), ' ORDER BY M.RequireDate, M.RequireID');
     PREPARE MM_stmt FROM @MM_sql;
-    EXECUTE MM_stmt USING @MM_TransID;
+    EXECUTE MM_stmt;
     DEALLOCATE PREPARE MM_stmt;
 END //
 

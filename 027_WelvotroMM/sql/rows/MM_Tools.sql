@@ -75,7 +75,12 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('MP2MO', 'FSizeID', 'FSizeID', N'Cỡ', 60, 4, 0, '', 4, 0, 0, 0, 1), ('MP2MO', 'VerID', 'VerID', N'Phiên bản', 60, 4, 0, '', 5, 0, 0, 0, 1),
 ('MP2MO', 'UMID1', 'UMID1', N'ĐVT', 50, 4, 0, '', 6, 0, 0, 0, 1), ('MP2MO', 'QtyUM1MP', 'QtyUM1MP', N'SL kế hoạch', 90, 2, 0, 'N2', 7, 0, 1, 0, 1),
 ('MP2MO', 'QtyUM1MO', 'QtyUM1MO', N'SL đã lập lệnh', 90, 2, 0, 'N2', 8, 0, 1, 0, 1), ('MP2MO', 'QtyUM1', 'QtyUM1', N'SL còn lại', 90, 2, 0, 'N2', 9, 0, 1, 0, 1),
-('MP2MO', 'DevDate', 'DevDate', N'Ngày giao', 80, 3, 0, '', 10, 0, 0, 0, 1);
+('MP2MO', 'DevDate', 'DevDate', N'Ngày giao', 80, 3, 0, '', 10, 0, 0, 0, 1),
+('MP2MO', 'QtyUM1RM', 'QtyUM1RM', N'SL còn lại', 90, 2, 0, 'N2', 11, 0, 1, 0, 1), ('MP2MO', 'QtyUM1MP1', 'QtyUM1MP1', N'SL kế hoạch SX', 90, 2, 0, 'N2', 12, 0, 1, 0, 1),
+('MP2MO', 'QtyUM1MO1', 'QtyUM1MO1', N'SL đã lập SX', 90, 2, 0, 'N2', 13, 0, 1, 0, 1), ('MP2MO', 'QtyUM1RM1', 'QtyUM1RM1', N'SL còn lại SX', 90, 2, 0, 'N2', 14, 0, 1, 0, 1),
+('MP2MO', 'QtyUM1MP2', 'QtyUM1MP2', N'SL kế hoạch GC', 90, 2, 0, 'N2', 15, 0, 1, 0, 1), ('MP2MO', 'QtyUM1MO2', 'QtyUM1MO2', N'SL đã lập GC', 90, 2, 0, 'N2', 16, 0, 1, 0, 1),
+('MP2MO', 'QtyUM1RM2', 'QtyUM1RM2', N'SL còn lại GC', 90, 2, 0, 'N2', 17, 0, 1, 0, 1), ('MP2MO', 'SOID', 'SOID', N'Đơn hàng', 100, 4, 0, '', 18, 0, 0, 0, 1),
+('MP2MO', 'StageID', 'StageID', N'Công đoạn', 100, 4, 0, '', 19, 0, 0, 0, 1), ('MP2MO', 'RItemID', 'RItemID', N'Mã hàng gốc', 100, 4, 0, '', 20, 0, 0, 0, 1);
 INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly, IsCount, IsFilterRow, IsGroupPanel, IsShowFooter) VALUES ('SO2MO', N'Đơn hàng: sản phẩm còn phải lập lệnh', 1, 1, 1, 0, 1);
 INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex, ColBand, IsSum, IsAllowEdit, IsVisible) VALUES
 ('SO2MO', 'SOID', 'SOID', N'Đơn hàng', 100, 4, 0, '', 0, 0, 0, 0, 1), ('SO2MO', 'ItemID', 'ItemID', N'Sản phẩm', 100, 4, 0, '', 1, 0, 0, 0, 1),
@@ -91,7 +96,12 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('MP2MR', 'ItemName1', 'ItemName1', N'Tên sản phẩm', 200, 4, 0, '', 2, 0, 0, 0, 1), ('MP2MR', 'FColorID', 'FColorID', N'Màu', 60, 4, 0, '', 3, 0, 0, 0, 1),
 ('MP2MR', 'FSizeID', 'FSizeID', N'Cỡ', 60, 4, 0, '', 4, 0, 0, 0, 1), ('MP2MR', 'VerID', 'VerID', N'Phiên bản', 60, 4, 0, '', 5, 0, 0, 0, 1),
 ('MP2MR', 'QtyUM1MP', 'QtyUM1MP', N'SL kế hoạch', 90, 2, 0, 'N2', 6, 0, 1, 0, 1), ('MP2MR', 'QtyUM1MR', 'QtyUM1MR', N'SL đã yêu cầu', 90, 2, 0, 'N2', 7, 0, 1, 0, 1),
-('MP2MR', 'QtyUM1', 'QtyUM1', N'SL còn lại', 90, 2, 0, 'N2', 8, 0, 1, 0, 1), ('MP2MR', 'DevDate', 'DevDate', N'Ngày giao', 80, 3, 0, '', 9, 0, 0, 0, 1);
+('MP2MR', 'QtyUM1', 'QtyUM1', N'SL còn lại', 90, 2, 0, 'N2', 8, 0, 1, 0, 1), ('MP2MR', 'DevDate', 'DevDate', N'Ngày giao', 80, 3, 0, '', 9, 0, 0, 0, 1),
+('MP2MR', 'QtyUM1RM', 'QtyUM1RM', N'SL còn lại', 90, 2, 0, 'N2', 10, 0, 1, 0, 1), ('MP2MR', 'QtyUM1MP1', 'QtyUM1MP1', N'SL kế hoạch SX', 90, 2, 0, 'N2', 11, 0, 1, 0, 1),
+('MP2MR', 'QtyUM1MR1', 'QtyUM1MR1', N'SL đã lập SX', 90, 2, 0, 'N2', 12, 0, 1, 0, 1), ('MP2MR', 'QtyUM1RM1', 'QtyUM1RM1', N'SL còn lại SX', 90, 2, 0, 'N2', 13, 0, 1, 0, 1),
+('MP2MR', 'QtyUM1MP2', 'QtyUM1MP2', N'SL kế hoạch GC', 90, 2, 0, 'N2', 14, 0, 1, 0, 1), ('MP2MR', 'QtyUM1MR2', 'QtyUM1MR2', N'SL đã lập GC', 90, 2, 0, 'N2', 15, 0, 1, 0, 1),
+('MP2MR', 'QtyUM1RM2', 'QtyUM1RM2', N'SL còn lại GC', 90, 2, 0, 'N2', 16, 0, 1, 0, 1), ('MP2MR', 'SOID', 'SOID', N'Đơn hàng', 100, 4, 0, '', 17, 0, 0, 0, 1),
+('MP2MR', 'StageID', 'StageID', N'Công đoạn', 100, 4, 0, '', 18, 0, 0, 0, 1), ('MP2MR', 'RItemID', 'RItemID', N'Mã hàng gốc', 100, 4, 0, '', 19, 0, 0, 0, 1);
 INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly, IsCount, IsFilterRow, IsGroupPanel, IsShowFooter) VALUES ('SO2MR', N'Đơn hàng: sản phẩm còn phải yêu cầu', 1, 1, 1, 0, 1);
 INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex, ColBand, IsSum, IsAllowEdit, IsVisible) VALUES
 ('SO2MR', 'SOID', 'SOID', N'Đơn hàng', 100, 4, 0, '', 0, 0, 0, 0, 1), ('SO2MR', 'ItemID', 'ItemID', N'Sản phẩm', 100, 4, 0, '', 1, 0, 0, 0, 1),
