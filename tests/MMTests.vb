@@ -620,6 +620,35 @@ Public Class MMTests
         Assert.Equal({Product & "|50"}, Enumerable.Range(0, lines.RowCount).Select(Function(i) lines.GetRowCellValue(i, "FItemID") & "|" & CDec(lines.GetRowCellValue(i, "QtyUM1")).ToString("0")))
     End Sub
 
+    ' MO's request picker (its tools' request number button): the approved request is listed, and its line ticked comes in as the
+    ' order's product line.
+    <Fact>
+    Public Sub Order_RequestPickerListsTheApprovedRequestAndTheOrderTakesItsLine()
+        Items()
+        Exec("DELETE FROM MM_tblRequireItem WHERE MRowID = 'T38QG'")
+        Exec("REPLACE INTO MM_tblRequire (MRowID, RequireID, RequireDate, TransID, BranchID, iApp) VALUES ('T38QG', 'T38Q-G', CURDATE(), 'MR', '" & JS_BranchID & "', 3)")
+        Exec("INSERT INTO MM_tblRequireItem (RowID, MRowID, FItemID, QtyUM1, DateTime2) VALUES ('T38IG', 'T38QG', '" & Product & "', 15, CURDATE())")
+        Dim screen = Session.Open("MO")
+        Session.Press(Session.Find(Of Control)(screen, "JS_ActionBar1"), "btnAdd")
+        Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabDetail")
+        tabs.GetType().GetMethod("RaiseHeaderButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(tabs, {tabs.CustomHeaderButtons.Cast(Of Object).Single(Function(b) "Tool".Equals(CObj(b).Tag))})
+        Dim box = Session.Find(Of DevExpress.XtraEditors.ButtonEdit)(screen, "txtMRID")
+        Try
+            OnDialog(Of MM.MM_frmOrderGMR)(Sub() box.PerformClick(box.Properties.Buttons(0)), Sub(f)
+                                                                                                 Dim requests = Session.Find(Of GridView)(f, "dgvList")
+                                                                                                 requests.SelectRow(Enumerable.Range(0, requests.RowCount).Single(Function(i) CStr(requests.GetRowCellValue(i, "RequireID")) = "T38Q-G"))
+                                                                                                 Session.Press(f, "btnGrid")
+                                                                                                 Session.Find(Of GridView)(f, "dgvItem").SelectRow(0)
+                                                                                                 Session.Press(f, "btnPivot")
+                                                                                             End Sub)
+        Finally
+            Exec("DELETE FROM MM_tblRequireItem WHERE MRowID = 'T38QG'")
+            Exec("DELETE FROM MM_tblRequire WHERE MRowID = 'T38QG'")
+        End Try
+        Dim lines = Session.Find(Of GridView)(screen, "dgvItemF")
+        Assert.Equal({Product & "|15"}, Enumerable.Range(0, lines.RowCount).Select(Function(i) lines.GetRowCellValue(i, "FItemID") & "|" & CDec(lines.GetRowCellValue(i, "QtyUM1")).ToString("0")))
+    End Sub
+
     ' MNE: a norm's material line found, edited in the grid and saved; reopened, the line has its new quantity.
     <Fact>
     Public Sub NormEdit_SavesAMaterialLinesQuantityAndItComesBackOnReopen()
