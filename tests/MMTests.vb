@@ -649,6 +649,21 @@ Public Class MMTests
         Assert.Equal({Product & "|15"}, Enumerable.Range(0, lines.RowCount).Select(Function(i) lines.GetRowCellValue(i, "FItemID") & "|" & CDec(lines.GetRowCellValue(i, "QtyUM1")).ToString("0")))
     End Sub
 
+    ' MR's list for a user who is no administrator (its Except reads the user's right, A): the request is listed.
+    <Fact>
+    Public Sub Request_ListShowsARequestToAUserWhoIsNoAdministrator()
+        Exec("REPLACE INTO MM_tblRequire (MRowID, RequireID, RequireDate, TransID, BranchID, CreatorID) VALUES ('T38QA', 'T38Q-A', CURDATE(), 'MR', '" & JS_BranchID & "', '" & JS_LoginID & "')")
+        Dim admin = JS_IsAdmin
+        JS_IsAdmin = False
+        Try
+            Dim list = Session.Find(Of GridView)(Session.Open("MR"), "dgvList")
+            Assert.Contains(Enumerable.Range(0, list.RowCount), Function(i) CStr(list.GetRowCellValue(i, "RequireID")) = "T38Q-A")
+        Finally
+            JS_IsAdmin = admin
+            Exec("DELETE FROM MM_tblRequire WHERE MRowID = 'T38QA'")
+        End Try
+    End Sub
+
     ' MNE: a norm's material line found, edited in the grid and saved; reopened, the line has its new quantity.
     <Fact>
     Public Sub NormEdit_SavesAMaterialLinesQuantityAndItComesBackOnReopen()

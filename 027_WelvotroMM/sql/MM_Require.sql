@@ -61,7 +61,7 @@ ALTER TABLE MM_tmpRequireItem DROP PRIMARY KEY, ADD SessionID VARCHAR(20) NOT NU
 
 DELIMITER //
 
--- The requirements that Where (alias M) selects; the lists name the kind (MR, OR) in their Except.
+-- The requirements that Where selects (alias M; A = the user's right of menu TransID on its branch); the lists name the kind (MR, OR) in their Except.
 CREATE PROCEDURE MM_spRequire_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
     SET @MM_sql = CONCAT('SELECT M.* FROM (SELECT r.MRowID, r.RequireID, r.RequireDate, r.Memo1, r.Memo2, r.StageID, r.ObjectID, ',
@@ -69,9 +69,11 @@ BEGIN
         'r.DevTel, r.DevMobile, r.IsWrap, r.iApp, r.iClosed, r.iColor, r.iSource, 0 AS ProcPer, 0 AS ProgrMR, ',
         'DATE_FORMAT(r.RequireDate, ''%Y/%m'') AS PeriodID, r.CreatorID, r.CreatedDate ',
         'FROM MM_tblRequire r LEFT JOIN CL_tblObjectList o ON o.ObjectID = r.ObjectID) M ',
+        'LEFT JOIN (SELECT a.BranchID AS aBranchID, a.iSPC FROM AD_tblMenuAllow a WHERE a.UserID = ? AND a.MenuID = ?) A ON A.aBranchID = M.BranchID ',
         IFNULL(`Where`, ''), ' ORDER BY M.RequireDate, M.RequireID');
+    SET @MM_user = IFNULL(UserID, ''), @MM_trans = IFNULL(TransID, '');
     PREPARE MM_stmt FROM @MM_sql;
-    EXECUTE MM_stmt;
+    EXECUTE MM_stmt USING @MM_user, @MM_trans;
     DEALLOCATE PREPARE MM_stmt;
 END //
 
