@@ -536,6 +536,7 @@ Public Class MMTests
         Dim list2 = Session.Find(Of GridView)(Session.Open("MMC"), "dgvList")
         Assert.Equal(2D, CDec(list2.GetRowCellValue(Enumerable.Range(0, list2.RowCount).Single(Function(i) CStr(list2.GetRowCellValue(i, "MachineID")) = "T38A"), "ShiftDay")))
         Exec("DELETE FROM MM_tblCapacity WHERE MachineID = 'T38A'")
+        Exec("CALL MM_spMaster_Del('T38PS')")
     End Sub
 
     ' MMC's standard of the machine categories (its tools' dialog): a category's output an hour changed and saved is kept.
@@ -553,6 +554,7 @@ Public Class MMTests
                                                                                     End Sub)
         Assert.Equal({"15.0000"}, Rows("SELECT PlanHourStd FROM MM_tblCapacityCate WHERE MacCateID = 'T38C'"))
         Exec("DELETE FROM MM_tblCapacityCate WHERE MacCateID = 'T38C'")
+        Exec("CALL MM_spMaster_Del('T38PS')")
     End Sub
 
     ' MO's and MR's sales order pickers (their tools' "from the sales order"): of the sales order's lines they offer those of the
@@ -721,6 +723,7 @@ Public Class MMTests
         Assert.Equal({"25"}, Rows("CALL MM_spStatisticItem_GMO('T38O-21', CURDATE(), 'T38W', 1, 1)").Select(Function(r) CDec(r.Split("|"c)(8)).ToString("0")))
         Exec("DELETE FROM MM_tblOrderF WHERE MRowID IN ('T38O21', 'T38O22')")
         Exec("DELETE FROM MM_tblOrder WHERE MRowID IN ('T38O21', 'T38O22')")
+        Exec("CALL MM_spMaster_Del('T38PS')")
     End Sub
 
     ' MW's order picker (its tools' order number button): of an order's two products, the one ticked comes in as the statistic's line.
@@ -751,6 +754,7 @@ Public Class MMTests
         Assert.Equal({Product & "|40"}, Enumerable.Range(0, lines.RowCount).Select(Function(i) lines.GetRowCellValue(i, "ItemID") & "|" & CDec(lines.GetRowCellValue(i, "QtyUM1")).ToString("0")))
         Exec("DELETE FROM MM_tblOrderF WHERE MRowID = 'T38O23'")
         Exec("DELETE FROM MM_tblOrder WHERE MRowID = 'T38O23'")
+        Exec("CALL MM_spMaster_Del('T38PS')")
     End Sub
 
     ' The capacity reports over the 6 working days from today, 30 laid on machine A on a working day: what is left of the category's
@@ -850,6 +854,7 @@ Public Class MMTests
         again.CapLoad()
         Assert.Equal({"T38K|15.0000"}, again.DataCap.Rows.Cast(Of DataRow).Select(Function(r) r("ItemPlanID") & "|" & CStr(r("Cap1Mac1h"))).ToArray())
         Exec("DELETE FROM MM_tblCapacityCate WHERE MacCateID = 'T38C'")
+        Exec("CALL MM_spMaster_Del('T38PS')")
     End Sub
 
     ' A plan item's quantity a model a day: staged day by day, saved over the plan's days, and shown again.
@@ -873,6 +878,7 @@ Public Class MMTests
         Assert.Equal({0D, 40D}, {CDec(r2(JS_Date2Col(Today))), CDec(r2(day2))})
         m.Mode1Load()
         Assert.Equal(40D, CDec(m.ModData.Rows.Cast(Of DataRow).Single(Function(r) CStr(r("ModelID")) = "T38MD")("PlanQty")))
+        Exec("CALL MM_spMaster_Del('T38PS')")
     End Sub
     ' An order picked for print as "Lệnh sản xuất (2)": its print class runs MM_prtOrder, which keeps the product with what the
     ' receipts made of it so far and the order's material, each row with its order's number.
