@@ -536,6 +536,134 @@ Public Class MMTests
         Dim list2 = Session.Find(Of GridView)(Session.Open("MMC"), "dgvList")
         Assert.Equal(2D, CDec(list2.GetRowCellValue(Enumerable.Range(0, list2.RowCount).Single(Function(i) CStr(list2.GetRowCellValue(i, "MachineID")) = "T38A"), "ShiftDay")))
         Exec("DELETE FROM MM_tblCapacity WHERE MachineID = 'T38A'")
+        Exec("CALL MM_spMaster_Del('T38PS')")
+    End Sub
+
+    ' MMC's standard of the machine categories (its tools' dialog): a category's output an hour changed and saved is kept.
+    <Fact>
+    Public Sub CapacityCate_SavesACategorysOutputAnHour()
+        Machines()
+        Exec("REPLACE INTO MM_tblCapacityCate (MacCateID, ItemPlanID, PlanHourStd, PlanMonDay) VALUES ('T38C', 'T38K', 12, 20)")
+        Dim screen = Session.Open("MMC")
+        Session.Press(screen, "btnTools")
+        OnDialog(Of MM.MM_frmCapacityCate)(Sub() Session.Press(screen, "btnMacCate"), Sub(f)
+                                                                                        Session.Press(f, "btnEdit")
+                                                                                        CType(Member(f, "ListData"), DataTable).Rows.Cast(Of DataRow).Single(Function(r) CStr(r("MacCateID")) = "T38C")("PlanHourStd") = 15D
+                                                                                        Session.Press(f, "btnSave")
+                                                                                        f.DialogResult = DialogResult.Abort
+                                                                                    End Sub)
+        Assert.Equal({"15.0000"}, Rows("SELECT PlanHourStd FROM MM_tblCapacityCate WHERE MacCateID = 'T38C'"))
+        Exec("DELETE FROM MM_tblCapacityCate WHERE MacCateID = 'T38C'")
+        Exec("CALL MM_spMaster_Del('T38PS')")
+    End Sub
+
+    ' MO's and MR's sales order pickers (their tools' "from the sales order"): of the sales order's lines they offer those of the
+    ' document's stage, and the line picked comes in as the document's product line.
+    <Theory>
+    <InlineData("MO", "btnCSO", "dgvItemF")>
+    <InlineData("MR", "btnSO", "dgvItem")>
+    Public Sub SalesOrderPicker_OffersTheStagesLinesAndTheDocumentTakesThem(code As String, button As String, grid As String)
+        Items()
+        Exec("INSERT IGNORE INTO CL_tblPMStage (StageID, StageName1) VALUES ('T38S1', 'Cắt thử')")
+        Exec("UPDATE CL_tblItemList SET StageID = IF(ItemID = '" & Product & "', 'T38S1', 'T38S2') WHERE ItemID IN ('" & Product & "', '" & Material & "')")
+        Exec("REPLACE INTO SM_tblOrder (MRowID, OrderID, OrderDate) VALUES ('T38SO', 'T38SO-1', CURDATE())")
+        Exec("REPLACE INTO SM_tblOrderItem (RowID, MRowID, ItemID, ColorID, SizeID, QtyUM1, DevDate) VALUES ('T38SD1', 'T38SO', '" & Product & "', '', '', 30, CURDATE()), ('T38SD2', 'T38SO', '" & Material & "', '', '', 20, CURDATE())")
+        Dim screen = Session.Open(code)
+        Session.Press(Session.Find(Of Control)(screen, "JS_ActionBar1"), "btnAdd")
+        Session.Enter(screen, "cmbStageID", "T38S1")
+        Dim direct = Welvotro.AP.AP_Shared.SetupMM.IsDirectSO
+        Welvotro.AP.AP_Shared.SetupMM.IsDirectSO = True
+        Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabDetail")
+        tabs.GetType().GetMethod("RaiseHeaderButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(tabs, {tabs.CustomHeaderButtons.Cast(Of Object).Single(Function(b) "Tool".Equals(CObj(b).Tag))})
+        Dim pick As Action(Of Form) = Sub(f)
+                                          Session.Enter(f, "txtSOID", "T38SO-1")
+                                          Session.Press(f, "btnCalc")
+                                          Dim offered = Session.Find(Of GridView)(f, "dgvItem")
+                                          Assert.Equal({Product}, Enumerable.Range(0, offered.RowCount).Select(Function(i) CStr(offered.GetRowCellValue(i, "ItemID"))))
+                                          offered.SelectRow(0)
+                                          Session.Press(f, "btnOK")
+                                      End Sub
+        Try
+            If code = "MO" Then OnDialog(Of MM.MM_frmOrderGSO)(Sub() Session.Press(screen, button), pick) Else OnDialog(Of MM.MM_frmRequireGSO)(Sub() Session.Press(screen, button), pick)
+        Finally
+            Welvotro.AP.AP_Shared.SetupMM.IsDirectSO = direct
+        End Try
+        Dim lines = Session.Find(Of GridView)(screen, grid)
+        Assert.Equal({Product & "|30"}, Enumerable.Range(0, lines.RowCount).Select(Function(i) lines.GetRowCellValue(i, "FItemID") & "|" & CDec(lines.GetRowCellValue(i, "QtyUM1")).ToString("0")))
+    End Sub
+
+    ' MO's and MR's plan pickers (their tools' plan number button): the approved plan is listed, its line still to take is offered, and
+    ' the line ticked comes in as the document's product line.
+    <Theory>
+    <InlineData("MO", "dgvItemF")>
+    <InlineData("MR", "dgvItem")>
+    Public Sub PlanPicker_ListsTheApprovedPlanAndTheDocumentTakesItsLine(code As String, grid As String)
+        Items()
+        Exec("REPLACE INTO MM_tblMaster (MRowID, MasterID, MasterDate, BranchID, iApp) VALUES ('T38PG', 'T38P-G', CURDATE(), '" & JS_BranchID & "', 3)")
+        Exec("REPLACE INTO MM_tblMasterR (RowID, MRowID, ItemID, QtyUM1, DevDate) VALUES ('T38RG', 'T38PG', '" & Product & "', 50, CURDATE())")
+        Dim screen = Session.Open(code)
+        Session.Press(Session.Find(Of Control)(screen, "JS_ActionBar1"), "btnAdd")
+        Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabDetail")
+        tabs.GetType().GetMethod("RaiseHeaderButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(tabs, {tabs.CustomHeaderButtons.Cast(Of Object).Single(Function(b) "Tool".Equals(CObj(b).Tag))})
+        Dim box = Session.Find(Of DevExpress.XtraEditors.ButtonEdit)(screen, "txtMPID")
+        Dim pick As Action(Of Form) = Sub(f)
+                                          Dim plans = Session.Find(Of GridView)(f, "dgvList")
+                                          plans.SelectRow(Enumerable.Range(0, plans.RowCount).Single(Function(i) CStr(plans.GetRowCellValue(i, "MasterID")) = "T38P-G"))
+                                          Session.Press(f, "btnGrid")
+                                          Session.Find(Of JS_GridBanded)(f, "dgvItem").CheckSelection.SelectRow(0, True)
+                                          Session.Press(f, "btnPivot")
+                                      End Sub
+        Try
+            If code = "MO" Then OnDialog(Of MM.MM_frmOrderGMP)(Sub() box.PerformClick(box.Properties.Buttons(0)), pick) Else OnDialog(Of MM.MM_frmRequireGMP)(Sub() box.PerformClick(box.Properties.Buttons(0)), pick)
+        Finally
+            Exec("CALL MM_spMaster_Del('T38PG')")
+        End Try
+        Dim lines = Session.Find(Of GridView)(screen, grid)
+        Assert.Equal({Product & "|50"}, Enumerable.Range(0, lines.RowCount).Select(Function(i) lines.GetRowCellValue(i, "FItemID") & "|" & CDec(lines.GetRowCellValue(i, "QtyUM1")).ToString("0")))
+    End Sub
+
+    ' MO's request picker (its tools' request number button): the approved request is listed, and its line ticked comes in as the
+    ' order's product line.
+    <Fact>
+    Public Sub Order_RequestPickerListsTheApprovedRequestAndTheOrderTakesItsLine()
+        Items()
+        Exec("DELETE FROM MM_tblRequireItem WHERE MRowID = 'T38QG'")
+        Exec("REPLACE INTO MM_tblRequire (MRowID, RequireID, RequireDate, TransID, BranchID, iApp) VALUES ('T38QG', 'T38Q-G', CURDATE(), 'MR', '" & JS_BranchID & "', 3)")
+        Exec("INSERT INTO MM_tblRequireItem (RowID, MRowID, FItemID, QtyUM1, DateTime2) VALUES ('T38IG', 'T38QG', '" & Product & "', 15, CURDATE())")
+        Dim screen = Session.Open("MO")
+        Session.Press(Session.Find(Of Control)(screen, "JS_ActionBar1"), "btnAdd")
+        Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabDetail")
+        tabs.GetType().GetMethod("RaiseHeaderButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(tabs, {tabs.CustomHeaderButtons.Cast(Of Object).Single(Function(b) "Tool".Equals(CObj(b).Tag))})
+        Dim box = Session.Find(Of DevExpress.XtraEditors.ButtonEdit)(screen, "txtMRID")
+        Try
+            OnDialog(Of MM.MM_frmOrderGMR)(Sub() box.PerformClick(box.Properties.Buttons(0)), Sub(f)
+                                                                                                 Dim requests = Session.Find(Of GridView)(f, "dgvList")
+                                                                                                 requests.SelectRow(Enumerable.Range(0, requests.RowCount).Single(Function(i) CStr(requests.GetRowCellValue(i, "RequireID")) = "T38Q-G"))
+                                                                                                 Session.Press(f, "btnGrid")
+                                                                                                 Session.Find(Of GridView)(f, "dgvItem").SelectRow(0)
+                                                                                                 Session.Press(f, "btnPivot")
+                                                                                             End Sub)
+        Finally
+            Exec("DELETE FROM MM_tblRequireItem WHERE MRowID = 'T38QG'")
+            Exec("DELETE FROM MM_tblRequire WHERE MRowID = 'T38QG'")
+        End Try
+        Dim lines = Session.Find(Of GridView)(screen, "dgvItemF")
+        Assert.Equal({Product & "|15"}, Enumerable.Range(0, lines.RowCount).Select(Function(i) lines.GetRowCellValue(i, "FItemID") & "|" & CDec(lines.GetRowCellValue(i, "QtyUM1")).ToString("0")))
+    End Sub
+
+    ' MR's list for a user who is no administrator (its Except reads the user's right, A): the request is listed.
+    <Fact>
+    Public Sub Request_ListShowsARequestToAUserWhoIsNoAdministrator()
+        Exec("REPLACE INTO MM_tblRequire (MRowID, RequireID, RequireDate, TransID, BranchID, CreatorID) VALUES ('T38QA', 'T38Q-A', CURDATE(), 'MR', '" & JS_BranchID & "', '" & JS_LoginID & "')")
+        Dim admin = JS_IsAdmin
+        JS_IsAdmin = False
+        Try
+            Dim list = Session.Find(Of GridView)(Session.Open("MR"), "dgvList")
+            Assert.Contains(Enumerable.Range(0, list.RowCount), Function(i) CStr(list.GetRowCellValue(i, "RequireID")) = "T38Q-A")
+        Finally
+            JS_IsAdmin = admin
+            Exec("DELETE FROM MM_tblRequire WHERE MRowID = 'T38QA'")
+        End Try
     End Sub
 
     ' MNE: a norm's material line found, edited in the grid and saved; reopened, the line has its new quantity.
@@ -595,6 +723,38 @@ Public Class MMTests
         Assert.Equal({"25"}, Rows("CALL MM_spStatisticItem_GMO('T38O-21', CURDATE(), 'T38W', 1, 1)").Select(Function(r) CDec(r.Split("|"c)(8)).ToString("0")))
         Exec("DELETE FROM MM_tblOrderF WHERE MRowID IN ('T38O21', 'T38O22')")
         Exec("DELETE FROM MM_tblOrder WHERE MRowID IN ('T38O21', 'T38O22')")
+        Exec("CALL MM_spMaster_Del('T38PS')")
+    End Sub
+
+    ' MW's order picker (its tools' order number button): of an order's two products, the one ticked comes in as the statistic's line.
+    <Fact>
+    Public Sub Statistic_OrderPickerTakesOnlyTheTickedProduct()
+        Machines()
+        Exec("UPDATE EM_tblCategory SET IsCap = 1 WHERE MacCateID = 'T38C'")
+        Exec("INSERT INTO CL_tblObjectList (ObjectID, ObjectName1, IsDepartment) VALUES ('T38W', 'Xưởng thống kê', 1) ON DUPLICATE KEY UPDATE IsDepartment = 1")
+        Exec("REPLACE INTO HT_tblShiftList (ShiftID, ShiftName1, ShiftHour, iShift) VALUES ('T38S', 'Ca thử', 8, 1)")
+        Exec("REPLACE INTO MM_tblOrder (MRowID, OrderID, OrderDate, ObjectID, BranchID, TransID, iApp) VALUES ('T38O23', 'T38O-23', CURDATE(), 'T38W', '" & JS_BranchID & "', 'MO', 3)")
+        Exec("REPLACE INTO MM_tblOrderF (RowID, MRowID, FItemID, QtyUM1, iRow) VALUES ('T38F23', 'T38O23', '" & Product & "', 40, 1), ('T38F24', 'T38O23', '" & Material & "', 25, 2)")
+        Dim screen = Session.Open("MW")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "cmbObjectID", "T38W")
+        Session.Enter(screen, "cmbMachineID", "T38A")
+        Session.Enter(screen, "cmbShiftID", "T38S")
+        Session.Find(Of DevExpress.Utils.FlyoutPanel)(screen, "flpTools").ShowPopup()
+        Dim box = Session.Find(Of DevExpress.XtraEditors.ButtonEdit)(screen, "txtMOID")
+        OnDialog(Of MM.MM_frmStatisticGMO)(Sub() box.PerformClick(box.Properties.Buttons(0)), Sub(f)
+                                                                                                 Dim orders = Session.Find(Of GridView)(f, "dgvList")
+                                                                                                 orders.SelectRow(Enumerable.Range(0, orders.RowCount).Single(Function(i) CStr(orders.GetRowCellValue(i, "OrderID")) = "T38O-23"))
+                                                                                                 Session.Press(f, "btnGrid")
+                                                                                                 Dim products = Session.Find(Of GridView)(f, "dgvItem")
+                                                                                                 products.SelectRow(Enumerable.Range(0, products.RowCount).Single(Function(i) CStr(products.GetRowCellValue(i, "ItemID")) = Product))
+                                                                                                 Session.Press(f, "btnPivot")
+                                                                                             End Sub)
+        Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
+        Assert.Equal({Product & "|40"}, Enumerable.Range(0, lines.RowCount).Select(Function(i) lines.GetRowCellValue(i, "ItemID") & "|" & CDec(lines.GetRowCellValue(i, "QtyUM1")).ToString("0")))
+        Exec("DELETE FROM MM_tblOrderF WHERE MRowID = 'T38O23'")
+        Exec("DELETE FROM MM_tblOrder WHERE MRowID = 'T38O23'")
+        Exec("CALL MM_spMaster_Del('T38PS')")
     End Sub
 
     ' The capacity reports over the 6 working days from today, 30 laid on machine A on a working day: what is left of the category's
@@ -694,6 +854,7 @@ Public Class MMTests
         again.CapLoad()
         Assert.Equal({"T38K|15.0000"}, again.DataCap.Rows.Cast(Of DataRow).Select(Function(r) r("ItemPlanID") & "|" & CStr(r("Cap1Mac1h"))).ToArray())
         Exec("DELETE FROM MM_tblCapacityCate WHERE MacCateID = 'T38C'")
+        Exec("CALL MM_spMaster_Del('T38PS')")
     End Sub
 
     ' A plan item's quantity a model a day: staged day by day, saved over the plan's days, and shown again.
@@ -717,6 +878,7 @@ Public Class MMTests
         Assert.Equal({0D, 40D}, {CDec(r2(JS_Date2Col(Today))), CDec(r2(day2))})
         m.Mode1Load()
         Assert.Equal(40D, CDec(m.ModData.Rows.Cast(Of DataRow).Single(Function(r) CStr(r("ModelID")) = "T38MD")("PlanQty")))
+        Exec("CALL MM_spMaster_Del('T38PS')")
     End Sub
     ' An order picked for print as "Lệnh sản xuất (2)": its print class runs MM_prtOrder, which keeps the product with what the
     ' receipts made of it so far and the order's material, each row with its order's number.

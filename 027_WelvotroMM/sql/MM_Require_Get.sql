@@ -42,7 +42,7 @@ BEGIN
      GROUP BY p.MasterID, p.MasterDate, r.MRowID, r.SOMRowID, r.SODRowID, r.ItemID, r.ColorID, r.SizeID, r.VerID, r.DevDate;
     UPDATE MM_tmpGetRQ g SET g.QtyUM1 = g.QtyUM1MP - g.QtyUM1MR;
     IF NOT IFNULL(IsLoad, 0) THEN
-        SELECT g.*, IFNULL(c.ItemName1, '') AS ItemName1, IFNULL(c.UMID1, '') AS UMID1, IFNULL(c.StageID, '') AS StageID
+        SELECT g.*, g.QtyUM1 AS QtyUM1RM, IFNULL(c.ItemName1, '') AS ItemName1, IFNULL(c.UMID1, '') AS UMID1, IFNULL(c.StageID, '') AS StageID
           FROM MM_tmpGetRQ g LEFT JOIN CL_tblItemList c ON c.ItemID = g.FItemID
          WHERE g.QtyUM1 > 0 ORDER BY g.MPID, g.FItemID, g.FColorID, g.FSizeID;
         DROP TEMPORARY TABLE IF EXISTS MM_tmpGetRQ;
@@ -56,7 +56,7 @@ CREATE PROCEDURE MM_spRequireItem_SO1(IN SOID VARCHAR(50))
 BEGIN
     SELECT o.OrderID AS SOID, o.MRowID AS SOMRowID, d.RowID AS SODRowID, d.ItemID, IFNULL(c.ItemName1, '') AS ItemName1, d.ColorID, d.SizeID,
            IFNULL(c.UMID1, '') AS UMID1, d.DevDate, d.QtyUM1, q.QtyUM1MR, d.QtyUM1 - q.QtyUM1MR AS QtyUM1RM,
-           CONCAT(d.ItemID, '|', d.ColorID, '|', d.SizeID) AS ViewI3ID
+           CONCAT(d.ItemID, '|', d.ColorID, '|', d.SizeID) AS ViewI3ID, IFNULL(c.StageID, '') AS StageID
       FROM SM_tblOrderItem d JOIN SM_tblOrder o ON o.MRowID = d.MRowID
       JOIN (SELECT x.RowID, (SELECT IFNULL(SUM(i.QtyUM1), 0) FROM MM_tblRequireItem i WHERE i.SODRowID = x.RowID) AS QtyUM1MR
               FROM SM_tblOrderItem x) q ON q.RowID = d.RowID
