@@ -86,13 +86,17 @@ Public Class IMTests
         End With
     End Function
 
-    ' Presses the button of box on screen and, in the picker it opens, ticks every document listed and every line of them and takes them.
-    Private Shared Sub Pick(screen As Form, box As String)
+    ' Presses the button of box on screen and, in the picker it opens, ticks every document listed (or only the document numbered only) and
+    ' every line of them and takes them.
+    Private Shared Sub Pick(screen As Form, box As String, Optional only As String = Nothing)
         Dim timer As New Timer With {.Interval = 100}
         AddHandler timer.Tick, Sub()
                                    For Each f In Application.OpenForms.OfType(Of IM_frmGet).Where(Function(g) g.Modal).ToArray()
                                        timer.Stop()
-                                       Session.Find(Of GridView)(f, "dgvList").SelectAll()
+                                       Dim list = Session.Find(Of GridView)(f, "dgvList")
+                                       For i = 0 To list.RowCount - 1
+                                           If only Is Nothing OrElse only.Equals(list.GetRowCellValue(i, "DocumentID")) Then list.SelectRow(i)
+                                       Next
                                        Session.Press(f, "btnGrid")
                                        Dim lines = Session.Find(Of JS_GridBand)(f, "dgbItem")
                                        For i = 0 To lines.RowCount - 1
@@ -629,7 +633,7 @@ Public Class IMTests
         Dim screen = Session.Open("IE")
         Session.Press(screen, "btnAdd")
         Session.Enter(screen, "slkObjectID", "T9MO")
-        Pick(screen, "txtSOID")
+        Pick(screen, "txtSOID", "T9MSO")
         Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
         Assert.Equal({Item & " " & S1 & " 3"}, Enumerable.Range(0, lines.RowCount).Select(Function(i) lines.GetRowCellValue(i, "ItemID") & " " & lines.GetRowCellValue(i, "StoreID") & " " & CDec(lines.GetRowCellValue(i, "QtyUM1")).ToString("0.##")))
     End Sub
