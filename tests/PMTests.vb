@@ -2,7 +2,8 @@
 
 ' PM's screens opened from the menu: the purchase receipt (PI) and return (PT) saved with their lines and reopened, their stock
 ' lines, the invoice (PV) that bills a receipt's lines, the order (PO), request (PR) and price comparison (PC) saved and reopened, the
-' lines that plans and sales orders' materials offer, and the report screens' layouts.
+' lines that plans and sales orders' materials offer, the header pickers that bring a source's lines in, the order's line tools, and the
+' report screens' layouts.
 <Collection("Program")>
 Public Class PMTests
     Private Const Vendor = "T9MV", Item = "T9PMI", Store = "T9PMK"
@@ -83,7 +84,7 @@ Public Class PMTests
         Dim failed As Exception = Nothing
         Dim timer As New Timer With {.Interval = 100}
         AddHandler timer.Tick, Sub()
-                                   Dim f = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible)
+                                   Dim f = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible AndAlso x.Modal)
                                    If f Is Nothing Then Return
                                    timer.Stop()
                                    Try
@@ -511,5 +512,79 @@ Public Class PMTests
         Assert.Equal({"3"}, GetTable("CALL PM_spOrderItem_CSO('T9MCSO', 1)").Rows.Cast(Of DataRow).Select(Function(r) CDec(r("QtyUM1RM")).ToString("0")))
         Exec("INSERT INTO CZ_tblItemList (SessionID, SODRowID, ViewI3ID, QtyUM1) VALUES ('T9MCSO', 'T9MSOD', '" & Item & "||', 2)")
         Assert.Equal({"2"}, GetTable("CALL PM_spOrderItem_CSO('T9MCSO', 0)").Rows.Cast(Of DataRow).Select(Function(r) CDec(r("QtyUM")).ToString("0")))
+    End Sub
+
+    ' A picker of the new document's header (its box's button) brings in the lines of the source document of the vendor's that its list
+    ' offers: the list found, every document and line ticked, and chosen, as the user does. The sources are each listed for the
+    ' picking document's own TransID, and each line chosen keeps its item.
+    <Theory>
+    <InlineData("PO", "txtPRID", "6")>
+    <InlineData("PO", "txtPCID", "6")>
+    <InlineData("PO", "txtMPID", "10")>
+    <InlineData("PI", "txtPOID", "10")>
+    <InlineData("PT", "txtPIID", "5")>
+    <InlineData("PR", "txtSOID", "8")>
+    <InlineData("PR", "txtIPID", "4")>
+    Public Sub Picker_BringsTheSourcesLines(code As String, box As String, qty As String)
+        Clear()
+        Dim d = "CURDATE() - INTERVAL 1 DAY"
+        Exec("DELETE FROM PM_tblRequestItem WHERE RowID = 'T9XPRD' OR PRDRowID = 'T9XPRD'")
+        Exec("DELETE FROM PM_tblOrderItem WHERE PRDRowID = 'T9XPRD' OR MPMRowID = 'T9XMP' OR SODRowID = 'T9XSOD' OR RowID = 'T9XPOD'")
+        Exec("DELETE FROM PM_tblReceiveItem WHERE PODRowID = 'T9XPOD'")
+        Exec("DELETE FROM PM_tblCompareItem WHERE PRDRowID = 'T9XPRD'")
+        Exec("DELETE FROM PM_tblRequestItem WHERE IPMRowID = 'T9XIP' OR SODRowID = 'T9XSOD'")
+        Exec("REPLACE INTO PM_tblRequest (MRowID, RequestID, RequestDate, StaffID, BranchID, TransID, iApp, iClosed) VALUES ('T9XPR', 'T9XPR', " & d & ", '" & Vendor & "', '" & JS_BranchID & "', 'PR', 3, 0)")
+        Exec("INSERT INTO PM_tblRequestItem (RowID, MRowID, ItemID, StoreID, QtyUM1, DevDate) VALUES ('T9XPRD', 'T9XPR', '" & Item & "', '" & Store & "', 6, CURDATE())")
+        Exec("REPLACE INTO PM_tblCompare (MRowID, EntryID, EntryDate, StaffID, BranchID, TransRQ, TransID, OrglID, iApp, iClosed) VALUES ('T9XPC', 'T9XPC', " & d & ", '" & Vendor & "', '" & JS_BranchID & "', 'PR', 'PC', 'VND', 3, 0)")
+        Exec("INSERT INTO PM_tblCompareItem (RowID, MRowID, PRDRowID, UMID, QtyUM, QtyUM1, iVendorGet, Vendor0ID, Vendor1ID, Unit0Cost, Unit1Cost) VALUES ('T9XPCD', 'T9XPC', 'T9XPRD', 'KG', 6, 6, 1, '" & Vendor & "', '" & Vendor & "', 1000, 1000)")
+        Exec("REPLACE INTO PM_tblOrder (MRowID, OrderID, OrderDate, ObjectID, BranchID, TransID, OrglID, iApp, iClosed, IsParent) VALUES ('T9XPO', 'T9XPO', " & d & ", '" & Vendor & "', '" & JS_BranchID & "', 'PO', 'VND', 3, 0, 0)")
+        Exec("INSERT INTO PM_tblOrderItem (RowID, MRowID, ItemID, StoreID, UMID, QtyUM, QtyUM1, CostUM, OrglAmt, BaseAmt, OrglAmtBefVat, BaseAmtBefVat, VatID) VALUES ('T9XPOD', 'T9XPO', '" & Item & "', '" & Store & "', 'KG', 10, 10, 1000, 10000, 10000, 10000, 10000, 'T9M10')")
+        Exec("REPLACE INTO MM_tblMaster (MRowID, MasterID, MasterDate, BranchID, TransID, iApp, iClosed) VALUES ('T9XMP', 'T9XMP', " & d & ", '" & JS_BranchID & "', 'MP', 3, 0)")
+        Exec("REPLACE INTO MM_tblMasterR (RowID, MRowID, ItemID, QtyUM1, DevDate) VALUES ('T9XMPR', 'T9XMP', '" & Item & "', 10, CURDATE())")
+        Exec("REPLACE INTO SM_tblOrder (MRowID, OrderID, OrderDate, ObjectID, BranchID, TransID, OrglID, iApp, iClosed, iSOType) VALUES ('T9XSO', 'T9XSO', " & d & ", '" & Vendor & "', '" & JS_BranchID & "', 'SO', 'VND', 3, 0, 2)")
+        Exec("REPLACE INTO SM_tblOrderItem (RowID, MRowID, ItemID, StoreID, UMID, QtyUM, QtyUM1) VALUES ('T9XSOD', 'T9XSO', '" & Item & "', '" & Store & "', 'KG', 8, 8)")
+        Exec("REPLACE INTO IM_tblMaster (MRowID, MasterID, MasterDate, BranchID, TransID, iApp, iClosed) VALUES ('T9XIP', 'T9XIP', " & d & ", '" & JS_BranchID & "', 'IP', 3, 0)")
+        Exec("REPLACE INTO IM_tblMasterItem (RowID, MRowID, ItemID, StoreID, QtyUM1, DevDate) VALUES ('T9XIPD', 'T9XIP', '" & Item & "', '" & Store & "', 4, CURDATE())")
+        If code = "PT" Then SavedDoc("PI", 5D, 20000D)
+        Dim screen = Session.Open(code)
+        Session.Press(screen, "btnAdd")
+        For Each value In {"slkObjectID", "slkDebtObjID", "slkStaffID", "slkDepartID", "cmbPaymentID=T9MT", "txtMemo1=Thử", "cmbOrglID=VND", "slkDevRequirer=ADMIN"}
+            Dim name = value.Split("="c)(0)
+            If screen.Controls.Find(name, True).Any() Then Session.Enter(screen, name, If(value.Contains("="), value.Split("="c)(1), Vendor))
+        Next
+        OnDialog(Of Form)(Sub(f)
+                              Session.Find(Of JS_FindBar)(f, "JS_FindBar1").Find()
+                              Session.Find(Of GridView)(f, "dgvList").SelectAll()
+                              Session.Press(f, "btnGrid")
+                              Dim offered = Session.Find(Of JS_GridBand)(f, "dgbItem")
+                              For n = 0 To offered.RowCount - 1
+                                  offered.CheckSelection.SelectRow(n, True)
+                              Next
+                              Session.Press(f, "btnPivot")
+                              Assert.Equal(DialogResult.OK, f.DialogResult)
+                          End Sub, Sub()
+                                       Dim pick = Session.Find(Of DevExpress.XtraEditors.ButtonEdit)(screen, box)
+                                       pick.PerformClick(pick.Properties.Buttons(0))
+                                   End Sub)
+        Dim lines = Session.Find(Of GridView)(screen, If(code = "PI" OrElse code = "PT", "dgvItem", "dgbItem"))
+        Dim field = If(code = "PR", "QtyUM1", "QtyUM")
+        Assert.Contains(Item & " " & qty, Enumerable.Range(0, lines.RowCount).Select(Function(n) String.Format("{0} {1:0}", lines.GetRowCellValue(n, "ItemID"), lines.GetRowCellValue(n, field))))
+    End Sub
+
+    ' The order's line tools (PO's Tools): a tool picked for a line of the order shown saves onto the line.
+    <Fact>
+    Public Sub OrderTools_SavesALinesTool()
+        Clear()
+        Exec("DELETE FROM PM_tblOrderItem WHERE MRowID = 'T9MOT'")
+        Exec("REPLACE INTO PM_tblOrder (MRowID, OrderID, OrderDate, ObjectID, BranchID, TransID, Memo1) VALUES ('T9MOT', 'T9MOT', CURDATE(), '" & Vendor & "', '" & JS_BranchID & "', 'PO', 'Công cụ thử')")
+        Exec("INSERT INTO PM_tblOrderItem (RowID, MRowID, ItemID, UMID, QtyUM, QtyUM1) VALUES ('T9MOTD', 'T9MOT', '" & Item & "', 'KG', 2, 2)")
+        Dim screen = Session.Open("PO")
+        Pick(screen, "MRowID", "T9MOT")
+        OnDialog(Of Welvotro.PM.PM_frmOrderTools)(Sub(f)
+                                                      Session.Press(f, "btnEdit")
+                                                      Session.Find(Of GridView)(f, "dgvItem").SetRowCellValue(0, "ToolsID", Item)
+                                                      Session.Press(f, "btnSave")
+                                                  End Sub, Sub() Click(screen, "btnTool"))
+        Assert.Equal({Item}, Rows("SELECT ToolsID FROM PM_tblOrderItem WHERE RowID = 'T9MOTD'"))
     End Sub
 End Class

@@ -54,7 +54,7 @@ ALTER TABLE PM_tmpCompareItem DROP PRIMARY KEY, DROP KEY MRowID, ADD SessionID V
 
 DELIMITER //
 
--- The comparisons of TransID that Where (alias P = comparison) selects.
+-- The comparisons of TransID (all of them for the order that picks from them) that Where (alias P = comparison) selects.
 CREATE PROCEDURE PM_spCompare_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
     DECLARE w TEXT DEFAULT TRIM(IFNULL(`Where`, ''));
@@ -64,9 +64,9 @@ BEGIN
         '(SELECT IFNULL(ROUND(100 * SUM(I.Vendor0ID <> '''') / COUNT(*)), 0) FROM PM_tblCompareItem I WHERE I.MRowID = P.MRowID) AS ProgrPC ',
         'FROM PM_tblCompare P LEFT JOIN CL_tblObjectList S ON S.ObjectID = P.StaffID ',
         IF(w = '', 'WHERE ', CONCAT(IF(UPPER(LEFT(w, 5)) = 'WHERE', w, CONCAT('WHERE ', w)), ' AND ')),
-        '(P.TransID = ?) ORDER BY P.EntryDate, P.EntryID');
+        '(P.TransID = ? OR ? NOT IN (SELECT X.TransID FROM PM_tblCompare X)) ORDER BY P.EntryDate, P.EntryID');
     PREPARE PM_stmt FROM @PM_sql;
-    EXECUTE PM_stmt USING @PM_TransID;
+    EXECUTE PM_stmt USING @PM_TransID, @PM_TransID;
     DEALLOCATE PREPARE PM_stmt;
 END //
 

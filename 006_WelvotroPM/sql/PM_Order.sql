@@ -86,7 +86,7 @@ ALTER TABLE PM_tmpOrderItem ADD SessionID VARCHAR(20) NOT NULL FIRST, ADD IsDel 
 
 DELIMITER //
 
--- The orders of TransID that Where (alias P = the order) selects, with the fields the header binds and the lines' totals.
+-- The orders of TransID (all of them for the document that picks from them) that Where (alias P = the order) selects, with the fields the header binds and the lines' totals.
 CREATE PROCEDURE PM_spOrder_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
     SET @PM_TransID = TransID;
@@ -95,7 +95,7 @@ BEGIN
         '(SELECT IFNULL(SUM(d.OrglAmt), 0) FROM PM_tblOrderItem d WHERE d.MRowID = o.MRowID) AS OrglAmt, ',
         '(SELECT IFNULL(SUM(d.BaseAmt), 0) FROM PM_tblOrderItem d WHERE d.MRowID = o.MRowID) AS BaseAmt ',
         'FROM PM_tblOrder o LEFT JOIN CL_tblObjectList c ON c.ObjectID = o.ObjectID ',
-        'WHERE (o.TransID = ? OR ? NOT IN (SELECT t.TransID FROM AD_tblTransList t WHERE t.ModuleID = ''PM''))) P ',
+        'WHERE (o.TransID = ? OR ? NOT IN (SELECT x.TransID FROM PM_tblOrder x))) P ',
         IFNULL(`Where`, ''), ' ORDER BY P.OrderDate, P.OrderID');
     PREPARE PM_stmt FROM @PM_sql;
     EXECUTE PM_stmt USING @PM_TransID, @PM_TransID;

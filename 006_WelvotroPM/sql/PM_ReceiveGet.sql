@@ -48,7 +48,8 @@ BEGIN
     CREATE TEMPORARY TABLE PM_tmpGet AS
     SELECT d.RowID AS PODRowID, d.MRowID AS PIMRowID, e.DocumentID AS PIID, e.DocumentDate AS PIDate, d.ItemID,
            IFNULL(c.ItemName1, '') AS ItemName1, d.ColorID, d.SizeID, d.AbcID, d.LotID, d.UMID, d.QtyUM, IFNULL(r.QtyRet, 0) AS QtyRet,
-           d.QtyUM - IFNULL(r.QtyRet, 0) AS QtyBal, d.CostUM, d.BaseAmt, d.VatID, d.StoreID, d.Remark1
+           d.QtyUM - IFNULL(r.QtyRet, 0) AS QtyBal, d.CostUM, d.BaseAmt, d.VatID, d.StoreID, d.Remark1,
+           CONCAT(d.ItemID, '|', d.ColorID, '|', d.SizeID) AS ViewI3ID
       FROM PM_tblReceiveItem d JOIN GA_tblEntry e ON e.MRowID = d.MRowID
       LEFT JOIN CL_tblItemList c ON c.ItemID = d.ItemID
       LEFT JOIN (SELECT i.PODRowID, SUM(i.QtyUM) AS QtyRet FROM PM_tblReceiveItem i JOIN GA_tblEntry t ON t.MRowID = i.MRowID
@@ -168,7 +169,8 @@ BEGIN
     CREATE TEMPORARY TABLE PM_tmpGet AS
     SELECT d.RowID AS SODRowID, d.MRowID AS SOMRowID, o.OrderID AS SOID, o.OrderDate, d.DevDate, d.StoreID, d.ItemID,
            IFNULL(c.ItemName1, '') AS ItemName1, d.ColorID, d.SizeID, d.AbcID, IFNULL(c.UMID1, '') AS UMID, d.QtyUM1,
-           IFNULL(k.QtyOrd, 0) AS QtyOrd, d.QtyUM1 - IFNULL(k.QtyOrd, 0) AS QtyBal, IFNULL(c.VatID1, '') AS VatID, d.Remark1
+           IFNULL(k.QtyOrd, 0) AS QtyOrd, d.QtyUM1 - IFNULL(k.QtyOrd, 0) AS QtyBal, IFNULL(c.VatID1, '') AS VatID, d.Remark1,
+           CONCAT(d.ItemID, '|', d.ColorID, '|', d.SizeID) AS ViewI3ID
       FROM SM_tblOrderItem d JOIN SM_tblOrder o ON o.MRowID = d.MRowID
       LEFT JOIN CL_tblItemList c ON c.ItemID = d.ItemID
       LEFT JOIN (SELECT i.SODRowID, SUM(i.QtyUM1) AS QtyOrd FROM PM_tblOrderItem i WHERE NOT IsPR AND i.SODRowID <> '' GROUP BY i.SODRowID

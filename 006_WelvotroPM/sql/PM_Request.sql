@@ -84,7 +84,7 @@ CREATE TABLE PM_tmpRequestItem (
 
 DELIMITER //
 
--- The requests of TransID that Where (alias P = request) selects.
+-- The requests of TransID (all of them for the order or comparison that picks from them) that Where (alias P = request) selects.
 CREATE PROCEDURE PM_spRequest_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
     DECLARE w TEXT DEFAULT TRIM(IFNULL(`Where`, ''));
@@ -96,9 +96,9 @@ BEGIN
         '0 AS ProgrPO, 0 AS ProgrPR ',
         'FROM PM_tblRequest P LEFT JOIN CL_tblObjectList D ON D.ObjectID = P.DepartID LEFT JOIN CL_tblObjectList S ON S.ObjectID = P.StaffID ',
         IF(w = '', 'WHERE ', CONCAT(IF(UPPER(LEFT(w, 5)) = 'WHERE', w, CONCAT('WHERE ', w)), ' AND ')),
-        '(P.TransID = ?) ORDER BY P.RequestDate, P.RequestID');
+        '(P.TransID = ? OR ? NOT IN (SELECT X.TransID FROM PM_tblRequest X)) ORDER BY P.RequestDate, P.RequestID');
     PREPARE PM_stmt FROM @PM_sql;
-    EXECUTE PM_stmt USING @PM_TransID;
+    EXECUTE PM_stmt USING @PM_TransID, @PM_TransID;
     DEALLOCATE PREPARE PM_stmt;
 END //
 

@@ -752,13 +752,14 @@ END //
 
 -- ---------------------------------------------------------------- material plans (IP)
 -- ProgrIM: the share (%) of the planned quantity that requisitions of the plan's items after its date have asked for.
+-- The plans of TransID, all of them for another document that picks from them (PM's request).
 CREATE PROCEDURE IM_spMaster_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
     SET @IM_TransID = TransID;
     SET @IM_sql = CONCAT('SELECT M.* FROM (SELECT m.MRowID, m.MasterID, m.MasterDate, m.MasterID AS DocumentID, m.MasterDate AS DocumentDate, ',
         'm.Memo1, m.Memo2, m.BranchID, m.TransID, m.iApp, m.iClosed, m.CreatorID, m.CreatedDate, DATE_FORMAT(m.MasterDate, ''%Y/%m'') AS PeriodID, ',
         'IFNULL((SELECT LEAST(100, ROUND(100 * SUM(i.QtyBA1) / NULLIF(SUM(i.QtyUM1), 0))) FROM IM_tblMasterItem i WHERE i.MRowID = m.MRowID), 0) AS ProgrIM ',
-        'FROM IM_tblMaster m WHERE m.TransID = ? OR IFNULL(?, '''') = '''') M ', IFNULL(`Where`, ''), ' ORDER BY M.MasterDate, M.MasterID');
+        'FROM IM_tblMaster m WHERE m.TransID = ? OR IFNULL(?, '''') NOT IN (SELECT x.TransID FROM IM_tblMaster x)) M ', IFNULL(`Where`, ''), ' ORDER BY M.MasterDate, M.MasterID');
     PREPARE IM_stmt FROM @IM_sql;
     EXECUTE IM_stmt USING @IM_TransID, @IM_TransID;
     DEALLOCATE PREPARE IM_stmt;

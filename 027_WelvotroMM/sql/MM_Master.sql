@@ -86,7 +86,7 @@ CREATE TABLE MM_tblMasterPitem (
 
 DELIMITER //
 
--- The plans of TransID that Where selects (alias M = the plan; A = the user's right on its branch, read by the list's Except).
+-- The plans of TransID (all of them for another part's document that picks from them) that Where selects (alias M = the plan; A = the user's right on its branch, read by the list's Except).
 CREATE PROCEDURE MM_spMaster_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
     SET @MM_user = IFNULL(UserID, ''), @MM_trans = IFNULL(TransID, '');
@@ -95,11 +95,11 @@ BEGIN
         '(SELECT IFNULL(GROUP_CONCAT(DISTINCT o.OrderID ORDER BY o.OrderID SEPARATOR '', ''), '''') FROM MM_tblMasterR r ',
         'JOIN SM_tblOrder o ON o.MRowID = r.SOMRowID WHERE r.MRowID = m.MRowID) AS SOList, ',
         '(SELECT IFNULL(SUM(r.QtyUM1), 0) FROM MM_tblMasterR r WHERE r.MRowID = m.MRowID) AS QtyUM1, m.CreatorID, m.CreatedDate ',
-        'FROM MM_tblMaster m WHERE m.TransID = ?) M ',
+        'FROM MM_tblMaster m WHERE m.TransID = ? OR ? NOT IN (SELECT x.TransID FROM MM_tblMaster x)) M ',
         'LEFT JOIN (SELECT a.BranchID AS aBranchID, a.iSPC FROM AD_tblMenuAllow a WHERE a.UserID = ? AND a.MenuID = ?) A ON A.aBranchID = M.BranchID ',
         IFNULL(`Where`, ''), ' ORDER BY M.MasterDate, M.MasterID');
     PREPARE MM_stmt FROM @MM_sql;
-    EXECUTE MM_stmt USING @MM_trans, @MM_user, @MM_trans;
+    EXECUTE MM_stmt USING @MM_trans, @MM_trans, @MM_user, @MM_trans;
     DEALLOCATE PREPARE MM_stmt;
 END //
 

@@ -37,3 +37,15 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 INSERT INTO AP_tblFindBar (FindID, DataFind, DataField, DataType, DataCaption1, DataCaption2, DataFunc, iRow) VALUES
 ('PO', 'PeriodID', 'PeriodID', 4, N'Kỳ', 'Period', 'Like', 1), ('PO', 'OrderID', 'OrderID', 4, N'Số đơn hàng', 'Number', 'Like', 2),
 ('PO', 'ObjectID', 'ObjectID', 4, N'Nhà cung cấp', 'Vendor', 'Like', 3), ('PO', 'iClosed', 'iClosed', 1, N'Đã đóng', 'Closed', '=', 4);
+-- The tools of the order's and the request's lines (POT, PRT: PM_frmOrderTools, PM_frmRequestTools on PM_spOrderTools_Load,
+-- PM_spRequestTools_Load), the tool a lookup of the items.
+INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly, IsCount, IsFilterRow, IsGroupPanel, IsShowFooter) VALUES
+('POT', N'Đơn đặt hàng mua: công cụ', 0, 0, 0, 0, 0), ('PRT', N'Yêu cầu mua hàng: công cụ', 0, 0, 0, 0, 0);
+INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex, IsSum, IsAllowEdit, IsVisible)
+SELECT g.GridID, x.ColName, x.ColName, x.Caption, x.ColWidth, x.ColType, x.ColEditor, x.ColFormat, x.ColIndex, 0, x.ColName = 'ToolsID', 1
+  FROM (SELECT 'POT' AS GridID UNION ALL SELECT 'PRT') g,
+       (SELECT 'ItemID' AS ColName, N'Mặt hàng' AS Caption, 110 AS ColWidth, 4 AS ColType, 0 AS ColEditor, '' AS ColFormat, 0 AS ColIndex
+        UNION ALL SELECT 'ItemName1', N'Tên mặt hàng', 200, 4, 0, '', 1 UNION ALL SELECT 'UMID', N'Đvt', 60, 4, 0, '', 2
+        UNION ALL SELECT 'QtyUM', N'Số lượng', 90, 2, 0, 'Q', 3 UNION ALL SELECT 'UMID1', N'Đvt chuẩn', 60, 4, 0, '', 4
+        UNION ALL SELECT 'QtyUM1', N'Số lượng chuẩn', 90, 2, 0, 'Q', 5 UNION ALL SELECT 'ToolsID', N'Công cụ', 120, 4, 10, '', 6) x
+ WHERE g.GridID = 'POT' OR x.ColName NOT IN ('UMID', 'QtyUM');
