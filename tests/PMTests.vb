@@ -587,4 +587,24 @@ Public Class PMTests
                                                   End Sub, Sub() Click(screen, "btnTool"))
         Assert.Equal({Item}, Rows("SELECT ToolsID FROM PM_tblOrderItem WHERE RowID = 'T9MOTD'"))
     End Sub
+
+    ' A double-click on a row of the purchase journal (PM11) opens the receipt it lists, on its own screen (PI).
+    <Fact>
+    Public Sub Journal_DoubleClickOpensTheReceipt()
+        Clear()
+        Dim receipt = SavedDoc("PI", 5D, 20000D)
+        Dim screen = Session.Open("PM11")
+        Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date1 = Today
+        Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date2 = Today
+        Session.Find(Of Welvotro.AP.AP_ucPrintListed)(screen, "AP_ObjListed1").Text = Vendor
+        Session.Press(screen, "btnGrid")
+        Dim rows = Session.Find(Of GridView)(screen, "dgbGrid")
+        Dim row = Enumerable.Range(0, rows.RowCount).Single(Function(i) CStr(rows.GetRowCellValue(i, "MRowID")) = receipt)
+        Using Session.Answer(DialogResult.Cancel)
+            GetType(GridView).GetMethod("OnRowCellClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).
+                Invoke(rows, {row, rows.Columns("DocumentID"), MouseButtons.Left, 2, Point.Empty})
+            Application.DoEvents()
+        End Using
+        Assert.Single(screen.MdiParent.MdiChildren.OfType(Of Welvotro.PM.PM_frmReceive)())
+    End Sub
 End Class

@@ -71,11 +71,11 @@ BEGIN
                            IsBranch, CreatorID);
     DROP TEMPORARY TABLE IF EXISTS PM_tmpOut;
     CREATE TEMPORARY TABLE PM_tmpOut AS
-    SELECT l.MRowID, l.DocumentID, l.DocumentDate, l.BranchID, l.ObjectID, l.ObjectName1, l.Memo1, l.OrglID, l.DebtAcctID, l.InvSeri,
+    SELECT l.TransID, l.MRowID, l.DocumentID, l.DocumentDate, l.BranchID, l.ObjectID, l.ObjectName1, l.Memo1, l.OrglID, l.DebtAcctID, l.InvSeri,
            l.InvNo, l.InvDate, l.CreatorID, SUM(l.OrglAmtBefVat) AS OrglAmtBefVat, SUM(l.BaseAmtBefVat) AS BaseAmtBefVat,
            SUM(l.BaseAmtVat) AS BaseAmtVat, SUM(l.BaseAmtAftVat) AS BaseAmtAftVat
       FROM PM_tmpLine l
-     GROUP BY l.MRowID, l.DocumentID, l.DocumentDate, l.BranchID, l.ObjectID, l.ObjectName1, l.Memo1, l.OrglID, l.DebtAcctID, l.InvSeri,
+     GROUP BY l.TransID, l.MRowID, l.DocumentID, l.DocumentDate, l.BranchID, l.ObjectID, l.ObjectName1, l.Memo1, l.OrglID, l.DebtAcctID, l.InvSeri,
               l.InvNo, l.InvDate, l.CreatorID
      ORDER BY l.DocumentDate, l.DocumentID;
     CALL PM_spReport_Output(OutputName, 'PM_tmpJournal', IsReturn);
