@@ -25,12 +25,15 @@ BEGIN
            IFNULL(SignID, '') AS SignID, d.iRow, d.FItemID, IFNULL(i.ItemName1, '') AS ItemName1, IFNULL(i.UMID1, '') AS UMID1,
            d.FColorID, d.FSizeID, d.StoreID, d.QtyUM1, d.QtyUM2, d.UMID, d.QtyUM, d.CostOM, d.AmtBefVat, d.VatID, d.AmtOfVat,
            d.MachineID, d.DateTime1, d.DateTime2, d.WorkHour, d.Remark1,
-           IF(IFNULL(IsPrgr, 0), IFNULL((SELECT SUM(p.QtyUM1) FROM MM_tblProductF p WHERE p.MOMRowID = d.MRowID AND p.FItemID = d.FItemID AND p.FColorID = d.FColorID AND p.FSizeID = d.FSizeID), 0), 0) AS QtyDone,
-           IF(IFNULL(IsPrgr, 0), d.QtyUM1 - IFNULL((SELECT SUM(p.QtyUM1) FROM MM_tblProductF p WHERE p.MOMRowID = d.MRowID AND p.FItemID = d.FItemID AND p.FColorID = d.FColorID AND p.FSizeID = d.FSizeID), 0), 0) AS QtyLeft,
+           IF(IFNULL(IsPrgr, 0), IFNULL(p.QtyDone, 0), 0) AS QtyDone, IF(IFNULL(IsPrgr, 0), d.QtyUM1 - IFNULL(p.QtyDone, 0), 0) AS QtyLeft,
            r.CreatorID
       FROM MM_tblOrder r JOIN CZ_tblSelectedList s ON s.SessionID = SessionID AND s.MRowID = r.MRowID
       JOIN MM_tblOrderF d ON d.MRowID = r.MRowID
       LEFT JOIN CL_tblObjectList o ON o.ObjectID = r.ObjectID LEFT JOIN CL_tblItemList i ON i.ItemID = d.FItemID
+      LEFT JOIN (SELECT f.MOMRowID, f.FItemID, f.FColorID, f.FSizeID, SUM(f.QtyUM1) AS QtyDone FROM MM_tblProductF f
+                   JOIN CZ_tblSelectedList s2 ON s2.SessionID = SessionID AND s2.MRowID = f.MOMRowID
+                  GROUP BY f.MOMRowID, f.FItemID, f.FColorID, f.FSizeID) p
+             ON p.MOMRowID = d.MRowID AND p.FItemID = d.FItemID AND p.FColorID = d.FColorID AND p.FSizeID = d.FSizeID
      WHERE d.FItemID <> ''
      ORDER BY r.OrderDate, r.OrderID, d.iRow;
     CALL MM_spPrintKeep(OutputName, 'MM_tmpPrtOrder');
