@@ -28,7 +28,7 @@ Public Class HRTests
 
     ' Each test leaves no employee or allowance of its own behind, for the other parts' tests count the branch's.
     Public Sub Dispose() Implements IDisposable.Dispose
-        For Each t In {"EmpList", "EmpJob", "EmpContract", "EmpSalary", "EmpBank"}
+        For Each t In {"EmpList", "EmpJob", "EmpContract", "EmpSalary", "EmpBank", "EmpQuit", "EmpAcciHist", "EmpAddr"}
             Exec("DELETE FROM HR_tbl" & t & " WHERE EmpRowID = '" & Emp & "'")
         Next
         For Each t In {"Allowance", "AllowanceApply", "AllowanceGift"}
@@ -197,5 +197,36 @@ Public Class HRTests
         Dim row = RowOf(view, "EmpID", Emp)
         Assert.Equal(5000000D, CDec(view.GetRowCellValue(row, "SalaryBasicOld")))
         Assert.Equal(1500000D, CDec(view.GetRowCellValue(row, "SalaryBasicInc")))
+    End Sub
+
+    ' Each report's Print previews its template (ReportID the menu code) over the rows its procedure wrote: the employee's row that the
+    ' report takes, dated from the report's date ({1} ten days before, {2} on it, {3} five days after), shows in the preview.
+    <Theory>
+    <InlineData("HR43", "HR_tblEmpSalary (RowID, EmpRowID, Date1, IsTrial) VALUES ('THR1P', '{0}', '{1}', 1)", "Nhân viên HR")>
+    <InlineData("HR45", "HR_tblEmpContract (RowID, EmpRowID, DocumentID, Date1, Date2) VALUES ('THR1P', '{0}', 'HĐ-THR1', '{1}', '{3}')", "HĐ-THR1")>
+    <InlineData("HR61", "HR_tblEmpQuit (RowID, EmpRowID, DecisionNo, iPause, Date1, Date2) VALUES ('THR1P', '{0}', 'QĐ-THR1', 1, '{1}', '{3}')", "QĐ-THR1")>
+    <InlineData("HR62", "HR_tblEmpQuit (RowID, EmpRowID, DecisionNo, iPause, Date1) VALUES ('THR1P', '{0}', 'QĐ-THR1', 0, '{2}')", "QĐ-THR1")>
+    <InlineData("HR65", "HR_tblEmpAcciHist (RowID, EmpRowID, AcciType, AcciDate) VALUES ('THR1P', '{0}', 'Ngã giàn giáo', '{2}')", "Ngã giàn giáo")>
+    <InlineData("HR66", "HR_tblEmpAddr (RowID, EmpRowID, Addr, Date1, IsRent) VALUES ('THR1P', '{0}', '12 Ngõ Trọ', '{1}', 1)", "12 Ngõ Trọ")>
+    Public Sub Reports_PrintTheRowsTheyReport(code As String, row As String, shown As String)
+        Employee()
+        Dim screen = Session.Open(code)
+        Dim d2 = Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date2
+        Exec("INSERT INTO " & String.Format(row, Emp, d2.AddDays(-10).ToString("yyyy-MM-dd"), d2.ToString("yyyy-MM-dd"), d2.AddDays(5).ToString("yyyy-MM-dd")))
+        Session.Press(screen, "btnPrint")
+        Dim preview = screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Last()
+        Dim texts As New List(Of String)
+        Dim walk As Action(Of Control) = Sub(c)
+                                             If TypeOf c Is DataGridView Then texts.AddRange(CType(c, DataGridView).Rows.Cast(Of DataGridViewRow).SelectMany(Function(r) r.Cells.Cast(Of DataGridViewCell).Select(Function(x) CStr(If(x.FormattedValue, "")))))
+                                             If TypeOf c Is Label Then texts.Add(c.Text)
+                                             For Each child As Control In c.Controls
+                                                 walk(child)
+                                             Next
+                                         End Sub
+        walk(preview)
+        preview.Close()
+        screen.Close()
+        Assert.Contains(Emp, String.Join(" ", texts))
+        Assert.Contains(shown, String.Join(" ", texts))
     End Sub
 End Class
