@@ -240,7 +240,7 @@ Public Class OMTests
     End Sub
 
     ' Each report run as a grid on today's documents: the receipt against the order, what is left to deliver, the order's cost, the
-    ' lines for the pivot and the vendor's progress; its pivot writes the same rows into its workbook.
+    ' lines for the pivot and the vendor's progress; its pivot writes the same rows into its workbook, its print previews them.
     <Theory>
     <InlineData("OM43", "dgbGrid", "DocumentID", "T8OF-1", "QtyUM1", "40")>
     <InlineData("OM45", "dgbGrid", "MOID", "T8OO-1", "QtyBal", "60")>
@@ -269,6 +269,16 @@ Public Class OMTests
             Assert.Contains(">" & value & "<", sheet.ReadToEnd())
         End Using
         zip.Dispose()
+        Session.Press(screen, "btnPrint")
+        Dim texts As New List(Of String)
+        Dim walk As Action(Of Control) = Sub(c)
+                                             If TypeOf c Is DataGridView Then texts.AddRange(CType(c, DataGridView).Rows.Cast(Of DataGridViewRow).SelectMany(Function(r) r.Cells.Cast(Of DataGridViewCell).Select(Function(x) CStr(If(x.FormattedValue, "")))))
+                                             For Each child As Control In c.Controls
+                                                 walk(child)
+                                             Next
+                                         End Sub
+        walk(Application.OpenForms.OfType(Of Welvotro.FR.FR_frmMaster).Last())
+        Assert.Contains(value, texts)
     End Sub
 
     ' OM44 by order: what the order still needs sent (200 needed, 150 sent, 10 taken back, 20 moved to another order) and what its
