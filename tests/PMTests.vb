@@ -309,6 +309,49 @@ Public Class PMTests
         Assert.Equal(expected, CDec(rows.GetRowCellValue(row, field)).ToString("0.##"))
     End Sub
 
+    ' A report's Print previews its rows through its template (FR_tblFastReport, ReportID = menu code): for today, the receipt and return
+    ' of the vendor, and its order (with a line of a service), parent order, request, price comparison and price list.
+    <Theory>
+    <InlineData("PM11", "Nhà cung cấp thử")>
+    <InlineData("PM12", "Hàng nhập thử")>
+    <InlineData("PM13", "Hàng nhập thử")>
+    <InlineData("PM15", "Hàng nhập thử")>
+    <InlineData("PM22", "Hàng nhập thử")>
+    <InlineData("PM59", "Hàng nhập thử")>
+    <InlineData("PM61", "T9PPR")>
+    <InlineData("PM62", "T9PPC")>
+    <InlineData("PM63", "T9PPO")>
+    <InlineData("PM69", "T9PPP")>
+    <InlineData("PM81", "T9PPO")>
+    <InlineData("PM85", "T9PPM")>
+    <InlineData("PM86", "Dịch vụ mua thử")>
+    <InlineData("PM89", "Nhà cung cấp thử")>
+    Public Sub ReportPrint_PreviewsTheReportsRows(code As String, expected As String)
+        Clear()
+        SavedDoc("PI", 5D, 20000D)
+        SavedDoc("PT", 2D, 20000D)
+        Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1, UMID, UMID1, Factor, Factor1, Factor3, iItem) VALUES ('T9PMS', 'Dịch vụ mua thử', 'KG', 'KG', 1, 1, 1, 0)")
+        Exec("DELETE FROM PM_tblOrderItem WHERE MRowID IN ('T9PPO', 'T9PPM')")
+        Exec("DELETE FROM PM_tblRequestItem WHERE MRowID = 'T9PPR'")
+        Exec("DELETE FROM PM_tblCompareItem WHERE MRowID = 'T9PPC'")
+        Exec("DELETE FROM PM_tblPriceMatrixItem WHERE MRowID = 'T9PPP'")
+        Exec("REPLACE INTO PM_tblOrder (MRowID, OrderID, OrderDate, ObjectID, BranchID, TransID, OrglID, iApp, iClosed, IsParent) VALUES ('T9PPO', 'T9PPO', CURDATE(), '" & Vendor & "', '" & JS_BranchID & "', 'PO', 'VND', 3, 0, 0), ('T9PPM', 'T9PPM', CURDATE(), '" & Vendor & "', '" & JS_BranchID & "', 'PO', 'VND', 3, 0, 1)")
+        Exec("INSERT INTO PM_tblOrderItem (RowID, MRowID, ItemID, StoreID, UMID, QtyUM, QtyUM1, CostUM, BaseAmtBefVat, DevDate) VALUES ('T9PPOD', 'T9PPO', '" & Item & "', '" & Store & "', 'KG', 10, 10, 1000, 10000, CURDATE()), ('T9PPOS', 'T9PPO', 'T9PMS', '', 'KG', 1, 1, 5000, 5000, CURDATE()), ('T9PPMD', 'T9PPM', '" & Item & "', '" & Store & "', 'KG', 20, 20, 1000, 20000, CURDATE())")
+        Exec("REPLACE INTO PM_tblRequest (MRowID, RequestID, RequestDate, StaffID, BranchID, TransID, iApp, iClosed) VALUES ('T9PPR', 'T9PPR', CURDATE(), '" & Vendor & "', '" & JS_BranchID & "', 'PR', 3, 0)")
+        Exec("INSERT INTO PM_tblRequestItem (RowID, MRowID, ItemID, StoreID, QtyUM1, DevDate) VALUES ('T9PPRD', 'T9PPR', '" & Item & "', '" & Store & "', 6, CURDATE())")
+        Exec("REPLACE INTO PM_tblCompare (MRowID, EntryID, EntryDate, StaffID, BranchID, TransRQ, TransID, OrglID, iApp, iClosed) VALUES ('T9PPC', 'T9PPC', CURDATE(), '" & Vendor & "', '" & JS_BranchID & "', 'PR', 'PC', 'VND', 3, 0)")
+        Exec("INSERT INTO PM_tblCompareItem (RowID, MRowID, PRDRowID, UMID, QtyUM, QtyUM1, iVendorGet, Vendor1ID, Unit1Cost) VALUES ('T9PPCD', 'T9PPC', 'T9PPRD', 'KG', 6, 6, 1, '" & Vendor & "', 1000)")
+        Exec("REPLACE INTO PM_tblPriceMatrix (MRowID, MatrixID, BranchID, ObjectID, OrglID, Date1, Date2, iApp) VALUES ('T9PPP', 'T9PPP', '" & JS_BranchID & "', '" & Vendor & "', 'VND', CURDATE() - INTERVAL 1 DAY, CURDATE() + INTERVAL 30 DAY, 3)")
+        Exec("INSERT INTO PM_tblPriceMatrixItem (RowID, MRowID, ItemID, UMID, QtyUM, UnitUM) VALUES ('T9PPPD', 'T9PPP', '" & Item & "', 'KG', 10, 21000)")
+        Dim screen = Session.Open(code)
+        Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date1 = Today
+        Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date2 = Today
+        ' The journal and the item lists refuse to run with every filter left open: the vendor's.
+        If screen.Controls.Find("AP_ObjListed1", True).Any() Then Session.Find(Of Welvotro.AP.AP_ucPrintListed)(screen, "AP_ObjListed1").Text = Vendor
+        Session.Press(screen, "btnPrint")
+        Assert.Contains(expected, Preview(screen, code))
+    End Sub
+
     ' The screens of PM that lay out their grids from start-up rows open from the menu with no error.
     <Theory>
     <InlineData("PT")>
