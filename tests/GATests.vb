@@ -231,10 +231,8 @@ Public Class GATests
         Assert.Equal({"1050"}, Rows("SELECT CAST(BaseBal AS SIGNED) FROM DM_tblDebtBal WHERE DebtID = 'TGA-DEBT'"))
     End Sub
 
-    ' A receipt of two lines of which a purchase invoice bills one: "not (fully) invoiced" lists only the other, of any date; the
-    ' period lists both, the billed one with its invoice number.
-    <Fact>
-    Public Sub InvoiceStatus_ListsTheReceiptLinesNoInvoiceBillsAndThePeriodsWithTheirInvoice()
+    ' The receipt TGAPI of two lines, 60 days ago, of which the purchase invoice TGAPV of today bills the first.
+    Private Shared Sub Receipt()
         Exec("DELETE FROM PM_tblInvoiceItem WHERE RowID LIKE 'TGAPI%'")
         Exec("DELETE FROM PM_tblReceiveItem WHERE MRowID = 'TGAPI'")
         Exec("DELETE FROM GA_tblEntryDev WHERE MRowID IN ('TGAPI', 'TGAPV')")
@@ -243,6 +241,13 @@ Public Class GATests
         Exec("INSERT INTO GA_tblEntryDev (MRowID, SessionID, InvNo) VALUES ('TGAPV', '', '0000123')")
         Exec("INSERT INTO PM_tblReceiveItem (RowID, MRowID, ItemID, QtyUM, BaseAmtBefVat, BaseAmtVat, iRow) VALUES ('TGAPI1', 'TGAPI', 'TGAI1', 10, 1000, 100, 1), ('TGAPI2', 'TGAPI', 'TGAI2', 5, 500, 50, 2)")
         Exec("INSERT INTO PM_tblInvoiceItem (RowID, MRowID, BaseAmtBefVat, BaseAmtVat) VALUES ('TGAPI1', 'TGAPV', 1000, 100)")
+    End Sub
+
+    ' A receipt of two lines of which a purchase invoice bills one: "not (fully) invoiced" lists only the other, of any date; the
+    ' period lists both, the billed one with its invoice number.
+    <Fact>
+    Public Sub InvoiceStatus_ListsTheReceiptLinesNoInvoiceBillsAndThePeriodsWithTheirInvoice()
+        Receipt()
         Dim screen = Session.Open("GA34")
         Session.Find(Of AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date1 = Today.AddDays(-60)
         Session.Find(Of AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date2 = Today
@@ -255,6 +260,51 @@ Public Class GATests
         Session.Find(Of AP_Option2Chk)(screen, "optPrint").ValueGrp = 2
         Session.Press(screen, "btnGrid")
         Assert.Equal({"TGAI1 0000123 0", "TGAI2  500"}, listed())
+    End Sub
+
+    ' The tables a print preview shows.
+    Private Shared Iterator Function Grids(c As Control) As IEnumerable(Of DataGridView)
+        If TypeOf c Is DataGridView Then Yield CType(c, DataGridView)
+        For Each child As Control In c.Controls
+            For Each g In Grids(child)
+                Yield g
+            Next
+        Next
+    End Function
+
+    ' The reports' prints: each code's Print previews its template over the rows its procedure wrote. A sale of 7000 in cash with 700
+    ' output VAT on an invoice lacking its tax code, a cost of 300 on a cost centre, the receipt's line not invoiced (of any date), a
+    ' sales note not invoiced.
+    <Fact>
+    Public Sub Prints_PreviewTheReportsRows()
+        Post("TGA-PR", "2030-03-15", "'1111', 7700, 0, '', '', '1'", "'5111', 0, 7000, '', '', '1'", "'33311', 0, 700, '', '', '1'",
+             "'6421', 300, 0, '', '', '2'", "'1111', 0, 300, '', '', '2'")
+        Exec("UPDATE GA_tblEntryDetail SET CFID = '01' WHERE RowID = 'TGA-PR0'")
+        Exec("UPDATE GA_tblEntryDetail SET InvNo = 'TGA0032', InvSeri = 'TG/31E', InvDate = '2030-03-15', InvName = 'Khách GA', BaseAmtBefVat = 7000, BaseAmtVat = 700 WHERE RowID = 'TGA-PR2'")
+        Exec("UPDATE GA_tblEntryDetail SET JobID = 'TGAJ29' WHERE RowID = 'TGA-PR3'")
+        Receipt()
+        Exec("DELETE FROM SM_tblDeliveryItem WHERE MRowID = 'TGASI'")
+        Exec("DELETE FROM GA_tblEntry WHERE MRowID = 'TGASI'")
+        Exec("INSERT INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, TransID) VALUES ('TGASI', 'TGASI', '2030-03-15', 'SI')")
+        Exec("INSERT INTO SM_tblDeliveryItem (RowID, MRowID, ItemID, QtyUM, BaseAmtBefVat, BaseAmtVat, iRow) VALUES ('TGASI1', 'TGASI', 'TGAI3', 2, 900, 90, 1)")
+        For Each c In {({"GA14", "5111"}, 7000D), ({"GA29", "TGAJ29"}, 300D), ({"GA32", "TGA0032"}, 700D), ({"GA34", "TGAI2"}, 500D), ({"GA36", "TGAI3"}, 900D),
+                       ({"GA39", "TGA0032"}, 700D), ({"GA43", "01"}, 7700D), ({"GA98", "01"}, 7700D), ({"GA99", "01"}, 7000D)}
+            Dim screen = Session.Open(c.Item1(0))
+            Dim dates = screen.Controls.Find("AP_PeriodDate1", True)
+            If dates.Length > 0 Then
+                CType(dates(0), AP_ucPeriodDate).Date1 = #3/1/2030#
+                CType(dates(0), AP_ucPeriodDate).Date2 = #3/31/2030#
+            Else
+                Session.Find(Of AP_PeriodList)(screen, "AP_PeriodList1").PeriodID1 = "2030/03"
+                Session.Find(Of AP_PeriodList)(screen, "AP_PeriodList1").PeriodID2 = "2030/03"
+            End If
+            Using Session.Answer(DialogResult.OK)
+                Session.Press(screen, "btnPrint")
+            End Using
+            Dim preview = screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single()
+            Dim shown = Grids(Session.Find(Of Control)(preview, "prcFastReport")).SelectMany(Function(g) CType(g.DataSource, DataTable).Rows.Cast(Of DataRow)).Select(Function(r) r.ItemArray.Select(Function(x) CStr(x)).ToArray())
+            Assert.True(shown.Any(Function(r) r.Contains(c.Item1(1)) AndAlso r.Contains(c.Item2.ToString("#,##0.##"))), c.Item1(0) & " previews no row of " & c.Item1(1) & " " & c.Item2)
+        Next
     End Sub
 
     ' A capital contribution paid in cash today raises the closing cash and equity lines by its amount and leaves their opening.

@@ -64,3 +64,226 @@ INSERT INTO FR_tblFastReport (MRowID, ReportID, ReportName1, ReportName2, Report
 INSERT INTO FR_tblFastReportSQL (MRowID, DataID, SQLQuery, IsPivot) VALUES
 ('FRGAGJ101', 'DT1', 'SELECT * FROM [z@OutputName_GA_tmpEntry1] ORDER BY DocumentDate, DocumentID, iRow', 1),
 ('FRGAINV01', 'DT1', 'SELECT * FROM [z@OutputName_GA_tmpInvoice1] ORDER BY DocumentDate, DocumentID, iRow', 1);
+
+-- The reports' prints (ReportID the menu code, GA14's by its option: code.option), each over the table its procedure fills,
+-- z<OutputName>_GA_tmp<Name>1.
+INSERT INTO FR_tblFastReport (MRowID, ReportID, ReportName1, ReportName2, ReportTitle1, ReportTitle2, FolderName, FileName, FileSource, iRow) VALUES
+('FRGA14_1', 'GA14.1', N'Sổ tổng hợp đối ứng tài khoản', 'Account summary by offset', N'SỔ TỔNG HỢP ĐỐI ỨNG TÀI KHOẢN', 'ACCOUNT SUMMARY BY OFFSET', 'GA', 'GA_rptOffset2.frx', N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="GA_rptOffset2">
+  <Dictionary>
+    <TableDataSource Name="DT1" ReferenceName="Data.DT1" DataType="System.Int32" Enabled="true"/>
+  </Dictionary>
+  <ReportPage Name="Page1">
+    <ReportTitleBand Name="ReportTitle1" Width="718.2" Height="28.35">
+      <TextObject Name="txtTitle" Width="718.2" Height="28.35" Text="SỔ TỔNG HỢP ĐỐI ỨNG TÀI KHOẢN" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/>
+    </ReportTitleBand>
+    <ColumnHeaderBand Name="ColumnHeader1" Top="32.35" Width="718.2" Height="18.9">
+      <TextObject Name="txtHead1" Left="0.0" Width="119.7" Height="18.9" Text="Tài khoản" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead2" Left="119.7" Width="119.7" Height="18.9" Text="Tên tài khoản" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead3" Left="239.4" Width="119.7" Height="18.9" Text="TK đối ứng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead4" Left="359.1" Width="119.7" Height="18.9" Text="Tên TK đối ứng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead5" Left="478.8" Width="119.7" Height="18.9" Text="Nợ" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead6" Left="598.5" Width="119.7" Height="18.9" Text="Có" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+    </ColumnHeaderBand>
+    <DataBand Name="Data1" Top="55.25" Width="718.2" Height="18.9" DataSource="DT1">
+      <TextObject Name="txtData1" Left="0.0" Width="119.7" Height="18.9" Text="[DT1.AccountID]"/>
+      <TextObject Name="txtData2" Left="119.7" Width="119.7" Height="18.9" Text="[DT1.AccountName1]"/>
+      <TextObject Name="txtData3" Left="239.4" Width="119.7" Height="18.9" Text="[DT1.OffAcctID]"/>
+      <TextObject Name="txtData4" Left="359.1" Width="119.7" Height="18.9" Text="[DT1.OffAcctName1]"/>
+      <TextObject Name="txtData5" Left="478.8" Width="119.7" Height="18.9" Text="[DT1.BaseDeb]" HorzAlign="Right"/>
+      <TextObject Name="txtData6" Left="598.5" Width="119.7" Height="18.9" Text="[DT1.BaseCrd]" HorzAlign="Right"/>
+    </DataBand>
+  </ReportPage>
+</Report>', 1),
+('FRGA14_2', 'GA14.2', N'Sổ tổng hợp đối ứng tài khoản cấp 1', 'Account summary by first-level offset', N'SỔ TỔNG HỢP ĐỐI ỨNG TÀI KHOẢN CẤP 1', 'ACCOUNT SUMMARY BY FIRST-LEVEL OFFSET', 'GA', 'GA_rptOffset2.frx', N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="GA_rptOffset2">
+  <Dictionary>
+    <TableDataSource Name="DT1" ReferenceName="Data.DT1" DataType="System.Int32" Enabled="true"/>
+  </Dictionary>
+  <ReportPage Name="Page1">
+    <ReportTitleBand Name="ReportTitle1" Width="718.2" Height="28.35">
+      <TextObject Name="txtTitle" Width="718.2" Height="28.35" Text="SỔ TỔNG HỢP ĐỐI ỨNG TÀI KHOẢN CẤP 1" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/>
+    </ReportTitleBand>
+    <ColumnHeaderBand Name="ColumnHeader1" Top="32.35" Width="718.2" Height="18.9">
+      <TextObject Name="txtHead1" Left="0.0" Width="119.7" Height="18.9" Text="Tài khoản" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead2" Left="119.7" Width="119.7" Height="18.9" Text="Tên tài khoản" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead3" Left="239.4" Width="119.7" Height="18.9" Text="TK đối ứng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead4" Left="359.1" Width="119.7" Height="18.9" Text="Tên TK đối ứng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead5" Left="478.8" Width="119.7" Height="18.9" Text="Nợ" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead6" Left="598.5" Width="119.7" Height="18.9" Text="Có" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+    </ColumnHeaderBand>
+    <DataBand Name="Data1" Top="55.25" Width="718.2" Height="18.9" DataSource="DT1">
+      <TextObject Name="txtData1" Left="0.0" Width="119.7" Height="18.9" Text="[DT1.AccountID]"/>
+      <TextObject Name="txtData2" Left="119.7" Width="119.7" Height="18.9" Text="[DT1.AccountName1]"/>
+      <TextObject Name="txtData3" Left="239.4" Width="119.7" Height="18.9" Text="[DT1.OffAcctID]"/>
+      <TextObject Name="txtData4" Left="359.1" Width="119.7" Height="18.9" Text="[DT1.OffAcctName1]"/>
+      <TextObject Name="txtData5" Left="478.8" Width="119.7" Height="18.9" Text="[DT1.BaseDeb]" HorzAlign="Right"/>
+      <TextObject Name="txtData6" Left="598.5" Width="119.7" Height="18.9" Text="[DT1.BaseCrd]" HorzAlign="Right"/>
+    </DataBand>
+  </ReportPage>
+</Report>', 1),
+('FRGA29', 'GA29', N'Phân tích chi phí', 'Cost analysis', N'PHÂN TÍCH CHI PHÍ', 'COST ANALYSIS', 'GA', 'GA_rptCosting9.frx', N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="GA_rptCosting9">
+  <Dictionary>
+    <TableDataSource Name="DT1" ReferenceName="Data.DT1" DataType="System.Int32" Enabled="true"/>
+  </Dictionary>
+  <ReportPage Name="Page1">
+    <ReportTitleBand Name="ReportTitle1" Width="718.2" Height="28.35">
+      <TextObject Name="txtTitle" Width="718.2" Height="28.35" Text="PHÂN TÍCH CHI PHÍ" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/>
+    </ReportTitleBand>
+    <ColumnHeaderBand Name="ColumnHeader1" Top="32.35" Width="718.2" Height="18.9">
+      <TextObject Name="txtHead1" Left="0.0" Width="102.6" Height="18.9" Text="Tài khoản" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead2" Left="102.6" Width="102.6" Height="18.9" Text="Kỳ" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead3" Left="205.2" Width="102.6" Height="18.9" Text="Dự án" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead4" Left="307.8" Width="102.6" Height="18.9" Text="Đối tượng CP" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead5" Left="410.4" Width="102.6" Height="18.9" Text="Tên đối tượng CP" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead6" Left="513.0" Width="102.6" Height="18.9" Text="Khoản mục" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead7" Left="615.6" Width="102.6" Height="18.9" Text="Chi phí" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+    </ColumnHeaderBand>
+    <DataBand Name="Data1" Top="55.25" Width="718.2" Height="18.9" DataSource="DT1">
+      <TextObject Name="txtData1" Left="0.0" Width="102.6" Height="18.9" Text="[DT1.AccountID]"/>
+      <TextObject Name="txtData2" Left="102.6" Width="102.6" Height="18.9" Text="[DT1.PeriodID]"/>
+      <TextObject Name="txtData3" Left="205.2" Width="102.6" Height="18.9" Text="[DT1.ProjID]"/>
+      <TextObject Name="txtData4" Left="307.8" Width="102.6" Height="18.9" Text="[DT1.JobID]"/>
+      <TextObject Name="txtData5" Left="410.4" Width="102.6" Height="18.9" Text="[DT1.JobName1]"/>
+      <TextObject Name="txtData6" Left="513.0" Width="102.6" Height="18.9" Text="[DT1.CostName1]"/>
+      <TextObject Name="txtData7" Left="615.6" Width="102.6" Height="18.9" Text="[DT1.Amount]" HorzAlign="Right"/>
+    </DataBand>
+  </ReportPage>
+</Report>', 1),
+('FRGA32', 'GA32', N'Bảng kê hóa đơn bán ra', 'Output VAT invoice list', N'BẢNG KÊ HÓA ĐƠN BÁN RA', 'OUTPUT VAT INVOICE LIST', 'GA', 'GA_rptInvOut.frx', N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="GA_rptInvOut">
+  <Dictionary>
+    <TableDataSource Name="DT1" ReferenceName="Data.DT1" DataType="System.Int32" Enabled="true"/>
+  </Dictionary>
+  <ReportPage Name="Page1">
+    <ReportTitleBand Name="ReportTitle1" Width="718.2" Height="28.35">
+      <TextObject Name="txtTitle" Width="718.2" Height="28.35" Text="BẢNG KÊ HÓA ĐƠN BÁN RA" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/>
+    </ReportTitleBand>
+    <ColumnHeaderBand Name="ColumnHeader1" Top="32.35" Width="718.2" Height="18.9">
+      <TextObject Name="txtHead1" Left="0.0" Width="89.8" Height="18.9" Text="Ký hiệu" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead2" Left="89.8" Width="89.8" Height="18.9" Text="Số HĐ" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead3" Left="179.6" Width="89.8" Height="18.9" Text="Ngày HĐ" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead4" Left="269.4" Width="89.8" Height="18.9" Text="Người mua" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead5" Left="359.2" Width="89.8" Height="18.9" Text="Mã số thuế" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead6" Left="449.0" Width="89.8" Height="18.9" Text="Doanh thu" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead7" Left="538.8" Width="89.8" Height="18.9" Text="Thuế suất" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead8" Left="628.6" Width="89.8" Height="18.9" Text="Thuế GTGT" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+    </ColumnHeaderBand>
+    <DataBand Name="Data1" Top="55.25" Width="718.2" Height="18.9" DataSource="DT1">
+      <TextObject Name="txtData1" Left="0.0" Width="89.8" Height="18.9" Text="[DT1.InvSeri]"/>
+      <TextObject Name="txtData2" Left="89.8" Width="89.8" Height="18.9" Text="[DT1.InvNo]"/>
+      <TextObject Name="txtData3" Left="179.6" Width="89.8" Height="18.9" Text="[DT1.InvDate]"/>
+      <TextObject Name="txtData4" Left="269.4" Width="89.8" Height="18.9" Text="[DT1.InvName]"/>
+      <TextObject Name="txtData5" Left="359.2" Width="89.8" Height="18.9" Text="[DT1.InvCode]"/>
+      <TextObject Name="txtData6" Left="449.0" Width="89.8" Height="18.9" Text="[DT1.BaseAmtBefVat]" HorzAlign="Right"/>
+      <TextObject Name="txtData7" Left="538.8" Width="89.8" Height="18.9" Text="[DT1.VatPer]" HorzAlign="Right"/>
+      <TextObject Name="txtData8" Left="628.6" Width="89.8" Height="18.9" Text="[DT1.BaseAmtVat]" HorzAlign="Right"/>
+    </DataBand>
+  </ReportPage>
+</Report>', 1),
+('FRGA34', 'GA34', N'Phiếu mua hàng: Tình trạng nhận hóa đơn', 'Receipts: invoices received', N'PHIẾU MUA HÀNG: TÌNH TRẠNG NHẬN HÓA ĐƠN', 'RECEIPTS: INVOICES RECEIVED', 'GA', 'GA_rptInvStatusPM.frx', N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="GA_rptInvStatusPM">
+  <Dictionary>
+    <TableDataSource Name="DT1" ReferenceName="Data.DT1" DataType="System.Int32" Enabled="true"/>
+  </Dictionary>
+  <ReportPage Name="Page1">
+    <ReportTitleBand Name="ReportTitle1" Width="718.2" Height="28.35">
+      <TextObject Name="txtTitle" Width="718.2" Height="28.35" Text="PHIẾU MUA HÀNG: TÌNH TRẠNG NHẬN HÓA ĐƠN" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/>
+    </ReportTitleBand>
+    <ColumnHeaderBand Name="ColumnHeader1" Top="32.35" Width="718.2" Height="18.9">
+      <TextObject Name="txtHead1" Left="0.0" Width="79.8" Height="18.9" Text="Số CT" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead2" Left="79.8" Width="79.8" Height="18.9" Text="Ngày" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead3" Left="159.6" Width="79.8" Height="18.9" Text="Đối tượng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead4" Left="239.4" Width="79.8" Height="18.9" Text="Mã hàng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead5" Left="319.2" Width="79.8" Height="18.9" Text="Tên hàng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead6" Left="399.0" Width="79.8" Height="18.9" Text="Số HĐ" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead7" Left="478.8" Width="79.8" Height="18.9" Text="Tiền nhận" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead8" Left="558.6" Width="79.8" Height="18.9" Text="Đã có HĐ" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead9" Left="638.4" Width="79.8" Height="18.9" Text="Còn lại" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+    </ColumnHeaderBand>
+    <DataBand Name="Data1" Top="55.25" Width="718.2" Height="18.9" DataSource="DT1">
+      <TextObject Name="txtData1" Left="0.0" Width="79.8" Height="18.9" Text="[DT1.DocumentID]"/>
+      <TextObject Name="txtData2" Left="79.8" Width="79.8" Height="18.9" Text="[DT1.DocumentDate]"/>
+      <TextObject Name="txtData3" Left="159.6" Width="79.8" Height="18.9" Text="[DT1.ObjectID]"/>
+      <TextObject Name="txtData4" Left="239.4" Width="79.8" Height="18.9" Text="[DT1.ItemID]"/>
+      <TextObject Name="txtData5" Left="319.2" Width="79.8" Height="18.9" Text="[DT1.ItemName1]"/>
+      <TextObject Name="txtData6" Left="399.0" Width="79.8" Height="18.9" Text="[DT1.InvNo]"/>
+      <TextObject Name="txtData7" Left="478.8" Width="79.8" Height="18.9" Text="[DT1.BaseAmtBefVatPI]" HorzAlign="Right"/>
+      <TextObject Name="txtData8" Left="558.6" Width="79.8" Height="18.9" Text="[DT1.BaseAmtBefVatPV]" HorzAlign="Right"/>
+      <TextObject Name="txtData9" Left="638.4" Width="79.8" Height="18.9" Text="[DT1.BaseAmtBefVatRM]" HorzAlign="Right"/>
+    </DataBand>
+  </ReportPage>
+</Report>', 1),
+('FRGA36', 'GA36', N'Phiếu bán hàng: Tình trạng xuất hóa đơn', 'Sales notes: invoices issued', N'PHIẾU BÁN HÀNG: TÌNH TRẠNG XUẤT HÓA ĐƠN', 'SALES NOTES: INVOICES ISSUED', 'GA', 'GA_rptInvStatusSM.frx', N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="GA_rptInvStatusSM">
+  <Dictionary>
+    <TableDataSource Name="DT1" ReferenceName="Data.DT1" DataType="System.Int32" Enabled="true"/>
+  </Dictionary>
+  <ReportPage Name="Page1">
+    <ReportTitleBand Name="ReportTitle1" Width="718.2" Height="28.35">
+      <TextObject Name="txtTitle" Width="718.2" Height="28.35" Text="PHIẾU BÁN HÀNG: TÌNH TRẠNG XUẤT HÓA ĐƠN" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/>
+    </ReportTitleBand>
+    <ColumnHeaderBand Name="ColumnHeader1" Top="32.35" Width="718.2" Height="18.9">
+      <TextObject Name="txtHead1" Left="0.0" Width="79.8" Height="18.9" Text="Số CT" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead2" Left="79.8" Width="79.8" Height="18.9" Text="Ngày" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead3" Left="159.6" Width="79.8" Height="18.9" Text="Đối tượng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead4" Left="239.4" Width="79.8" Height="18.9" Text="Mã hàng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead5" Left="319.2" Width="79.8" Height="18.9" Text="Tên hàng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead6" Left="399.0" Width="79.8" Height="18.9" Text="Số HĐ" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead7" Left="478.8" Width="79.8" Height="18.9" Text="Tiền xuất" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead8" Left="558.6" Width="79.8" Height="18.9" Text="Đã xuất HĐ" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead9" Left="638.4" Width="79.8" Height="18.9" Text="Còn lại" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+    </ColumnHeaderBand>
+    <DataBand Name="Data1" Top="55.25" Width="718.2" Height="18.9" DataSource="DT1">
+      <TextObject Name="txtData1" Left="0.0" Width="79.8" Height="18.9" Text="[DT1.DocumentID]"/>
+      <TextObject Name="txtData2" Left="79.8" Width="79.8" Height="18.9" Text="[DT1.DocumentDate]"/>
+      <TextObject Name="txtData3" Left="159.6" Width="79.8" Height="18.9" Text="[DT1.ObjectID]"/>
+      <TextObject Name="txtData4" Left="239.4" Width="79.8" Height="18.9" Text="[DT1.ItemID]"/>
+      <TextObject Name="txtData5" Left="319.2" Width="79.8" Height="18.9" Text="[DT1.ItemName1]"/>
+      <TextObject Name="txtData6" Left="399.0" Width="79.8" Height="18.9" Text="[DT1.InvNo]"/>
+      <TextObject Name="txtData7" Left="478.8" Width="79.8" Height="18.9" Text="[DT1.BaseAmtBefVatSI]" HorzAlign="Right"/>
+      <TextObject Name="txtData8" Left="558.6" Width="79.8" Height="18.9" Text="[DT1.BaseAmtBefVatSV]" HorzAlign="Right"/>
+      <TextObject Name="txtData9" Left="638.4" Width="79.8" Height="18.9" Text="[DT1.BaseAmtBefVatRM]" HorzAlign="Right"/>
+    </DataBand>
+  </ReportPage>
+</Report>', 1),
+('FRGA39', 'GA39', N'Kiểm tra hóa đơn', 'Invoice check', N'KIỂM TRA HÓA ĐƠN', 'INVOICE CHECK', 'GA', 'GA_rptInvCheck.frx', N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="GA_rptInvCheck">
+  <Dictionary>
+    <TableDataSource Name="DT1" ReferenceName="Data.DT1" DataType="System.Int32" Enabled="true"/>
+  </Dictionary>
+  <ReportPage Name="Page1">
+    <ReportTitleBand Name="ReportTitle1" Width="718.2" Height="28.35">
+      <TextObject Name="txtTitle" Width="718.2" Height="28.35" Text="KIỂM TRA HÓA ĐƠN" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/>
+    </ReportTitleBand>
+    <ColumnHeaderBand Name="ColumnHeader1" Top="32.35" Width="718.2" Height="18.9">
+      <TextObject Name="txtHead1" Left="0.0" Width="89.8" Height="18.9" Text="Số CT" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead2" Left="89.8" Width="89.8" Height="18.9" Text="Ngày" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead3" Left="179.6" Width="89.8" Height="18.9" Text="Tài khoản" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead4" Left="269.4" Width="89.8" Height="18.9" Text="Số HĐ" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead5" Left="359.2" Width="89.8" Height="18.9" Text="Ngày HĐ" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead6" Left="449.0" Width="89.8" Height="18.9" Text="Mã số thuế" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead7" Left="538.8" Width="89.8" Height="18.9" Text="Thuế GTGT" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead8" Left="628.6" Width="89.8" Height="18.9" Text="Lỗi" Font="Tahoma, 8pt, style=Bold"/>
+    </ColumnHeaderBand>
+    <DataBand Name="Data1" Top="55.25" Width="718.2" Height="18.9" DataSource="DT1">
+      <TextObject Name="txtData1" Left="0.0" Width="89.8" Height="18.9" Text="[DT1.DocumentID]"/>
+      <TextObject Name="txtData2" Left="89.8" Width="89.8" Height="18.9" Text="[DT1.DocumentDate]"/>
+      <TextObject Name="txtData3" Left="179.6" Width="89.8" Height="18.9" Text="[DT1.AccountID]"/>
+      <TextObject Name="txtData4" Left="269.4" Width="89.8" Height="18.9" Text="[DT1.InvNo]"/>
+      <TextObject Name="txtData5" Left="359.2" Width="89.8" Height="18.9" Text="[DT1.InvDate]"/>
+      <TextObject Name="txtData6" Left="449.0" Width="89.8" Height="18.9" Text="[DT1.InvCode]"/>
+      <TextObject Name="txtData7" Left="538.8" Width="89.8" Height="18.9" Text="[DT1.BaseAmtVat]" HorzAlign="Right"/>
+      <TextObject Name="txtData8" Left="628.6" Width="89.8" Height="18.9" Text="[DT1.CheckText]"/>
+    </DataBand>
+  </ReportPage>
+</Report>', 1);
+INSERT INTO FR_tblFastReportSQL (MRowID, DataID, SQLQuery, IsPivot) VALUES
+('FRGA14_1', 'DT1', 'SELECT * FROM [z@OutputName_GA_tmpOffset21] ORDER BY AccountID, OffAcctID', 1),
+('FRGA14_2', 'DT1', 'SELECT * FROM [z@OutputName_GA_tmpOffset21] ORDER BY AccountID, OffAcctID', 1),
+('FRGA29', 'DT1', 'SELECT * FROM [z@OutputName_GA_tmpCosting1] ORDER BY AccountID, PeriodID, ProjID, JobID, CostID', 1),
+('FRGA32', 'DT1', 'SELECT * FROM [z@OutputName_GA_tmpInvOut1] ORDER BY GroupID, InvDate, InvNo', 1),
+('FRGA34', 'DT1', 'SELECT * FROM [z@OutputName_GA_tmpInvStatusPM1] ORDER BY DocumentDate, DocumentID, ItemID', 1),
+('FRGA36', 'DT1', 'SELECT * FROM [z@OutputName_GA_tmpInvStatusSM1] ORDER BY DocumentDate, DocumentID, ItemID', 1),
+('FRGA39', 'DT1', 'SELECT * FROM [z@OutputName_GA_tmpInvCheck1] ORDER BY DocumentDate, DocumentID', 1);
