@@ -637,4 +637,44 @@ Public Class IMTests
         Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
         Assert.Equal({Item & " " & S1 & " 3"}, Enumerable.Range(0, lines.RowCount).Select(Function(i) lines.GetRowCellValue(i, "ItemID") & " " & lines.GetRowCellValue(i, "StoreID") & " " & CDec(lines.GetRowCellValue(i, "QtyUM1")).ToString("0.##")))
     End Sub
+
+    ' Each report's Print previews its template (FR_frmMaster) over the rows its procedure left: the item entered shows in it.
+    <Theory>
+    <InlineData("IM11")> <InlineData("IM12")> <InlineData("IM24")> <InlineData("IM46")> <InlineData("IM72")>
+    <InlineData("IM81")> <InlineData("IM86")> <InlineData("IM89")> <InlineData("IM91")> <InlineData("IM96")>
+    Public Sub Report_PrintPreviewsItsRows(code As String)
+        Clear()
+        Stock("II", S1, 10D, 1000D, Today)
+        Dim issue = CStr(Stock("IE", S1, 4D, 400D, Today).ListPosition()("MRowID"))
+        Select Case code
+            Case "IM81" : Move("IT", S1, S2, 2D)
+            Case "IM86" : Exec("UPDATE IM_tblEntryItem SET ProjID = 'T9MPJ' WHERE MRowID = '" & issue & "'")
+            Case "IM91"
+                Exec("DELETE FROM IM_tblConfirmItem WHERE MRowID = 'T9MCF'") : Exec("DELETE FROM IM_tblConfirm WHERE MRowID = 'T9MCF'")
+                Exec("INSERT INTO IM_tblConfirm (MRowID, EntryID, EntryDate, TransID, StoreID) VALUES ('T9MCF', 'T9MCF', CURDATE(), 'ID', '" & S1 & "')")
+                Exec("INSERT INTO IM_tblConfirmItem (RowID, MRowID, IVDRowID, StoreID, QtyUM1) SELECT 'T9MCF1', 'T9MCF', RowID, StoreID, 4 FROM IM_tblEntryItem WHERE MRowID = '" & issue & "'")
+            Case "IM46"
+                Dim rs As New IM_clsRequire With {.Trans = New JS_clsTrans With {.TransID = "IR"}, .iSave = 2, .SessionID = JS_Funs.JS_NewID}
+                rs.ListLoad(" WHERE (1=0)")
+                rs.ListAdd()
+                rs.ItemLoad(True)
+                Dim line = rs.ItemNew()
+                line("ItemID") = Item : line("StoreID") = S1 : line("QtyUM1") = 6D
+                Assert.True(rs.ItemSave() AndAlso rs.ListSave())
+        End Select
+        Dim screen = Session.Open(code)
+        Session.Find(Of AP.AP_ucPrintListed)(screen, "AP_ItemListed1").Text = Item
+        Using Session.Answer(DialogResult.OK)
+            Session.Press(screen, "btnPrint")
+        End Using
+        Dim texts As New List(Of String)
+        Dim walk As Action(Of Control) = Sub(c)
+                                             If TypeOf c Is DataGridView Then texts.AddRange(CType(c, DataGridView).Rows.Cast(Of DataGridViewRow).SelectMany(Function(r) r.Cells.Cast(Of DataGridViewCell).Select(Function(x) CStr(If(x.FormattedValue, "")))))
+                                             For Each child As Control In c.Controls
+                                                 walk(child)
+                                             Next
+                                         End Sub
+        walk(screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single())
+        Assert.Contains(Item, texts)
+    End Sub
 End Class
