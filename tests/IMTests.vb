@@ -1,4 +1,4 @@
-Imports DevExpress.XtraGrid.Views.Grid
+﻿Imports DevExpress.XtraGrid.Views.Grid
 Imports Welvotro.IM
 
 ' IM's screens from the menu and the rules their saves and calculations rest on: transfers write their stock lines out of one
@@ -86,12 +86,12 @@ Public Class IMTests
         End With
     End Function
 
-    ' Presses the button of box on screen and, in the picker it opens, ticks every document listed (or only the document numbered only) and
-    ' every line of them and takes them.
+    ' Presses the button of box (or the button box) on screen and, in the picker it opens, ticks every document listed (or only the
+    ' document numbered only) and every line of them and takes them.
     Private Shared Sub Pick(screen As Form, box As String, Optional only As String = Nothing)
         Dim timer As New Timer With {.Interval = 100}
         AddHandler timer.Tick, Sub()
-                                   For Each f In Application.OpenForms.OfType(Of IM_frmGet).Where(Function(g) g.Modal).ToArray()
+                                   For Each f In Application.OpenForms.OfType(Of JS_Form).Where(Function(g) g.Modal).ToArray()
                                        timer.Stop()
                                        Dim list = Session.Find(Of GridView)(f, "dgvList")
                                        For i = 0 To list.RowCount - 1
@@ -107,8 +107,8 @@ Public Class IMTests
                                    Next
                                End Sub
         timer.Start()
-        Dim edit = Session.Find(Of DevExpress.XtraEditors.ButtonEdit)(screen, box)
-        edit.PerformClick(edit.Properties.Buttons(0))
+        Dim edit = TryCast(Session.Find(Of Control)(screen, box), DevExpress.XtraEditors.ButtonEdit)
+        If edit Is Nothing Then Session.Press(screen, box) Else edit.PerformClick(edit.Properties.Buttons(0))
         timer.Dispose()
     End Sub
 
@@ -676,5 +676,25 @@ Public Class IMTests
                                          End Sub
         walk(screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single())
         Assert.Contains(Item, texts)
+    End Sub
+
+    ' IE's BOM picker lists the approved internal receipts of its object and brings in, for the lines ticked, the materials of their
+    ' product by the version of its norm: 5 received at 2 a piece with 10% loss give 11.
+    <Fact>
+    Public Sub BomPicker_OfAnIssue_BringsInTheMaterialsOfTheReceivedProductByItsNorm()
+        Clear()
+        Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1, UMID1, Factor1, iItem) VALUES ('T9IMM', 'Nguyên liệu thử', 'KG', 1, 1)")
+        Exec("DELETE FROM MM_tblNormM WHERE MRowID = 'T9MN'") : Exec("DELETE FROM MM_tblNorm WHERE MRowID = 'T9MN'")
+        Exec("INSERT INTO MM_tblNorm (MRowID, FItemID, VerID, iApp) VALUES ('T9MN', '" & Item & "', 'T9V', 3)")
+        Exec("INSERT INTO MM_tblNormM (RowID, MRowID, MItemID, QtyUM1, LossPer) VALUES ('T9MN1', 'T9MN', 'T9IMM', 2, 10)")
+        Exec("UPDATE GA_tblEntry SET ObjectID = 'T9MO', iApp = 3 WHERE MRowID = '" & CStr(Stock("II", S1, 5D, 500D, Today).ListPosition()("MRowID")) & "'")
+        Dim screen = Session.Open("IE")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "slkObjectID", "T9MO")
+        Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabDetail")
+        tabs.GetType().GetMethod("RaiseHeaderButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(tabs, {tabs.CustomHeaderButtons(0)})
+        Pick(screen, "btnBOM")
+        Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
+        Assert.Equal({"T9IMM 11"}, Enumerable.Range(0, lines.RowCount).Select(Function(i) lines.GetRowCellValue(i, "ItemID") & " " & CDec(lines.GetRowCellValue(i, "QtyUM1")).ToString("0.##")))
     End Sub
 End Class

@@ -117,7 +117,8 @@ BEGIN
                AND (IFNULL(pStoreID, '') = '' OR l.StoreID = pStoreID) AND l.MRowID <> IFNULL(pNotMRowID, ''));
 END //
 
--- The documents of TransID that Where (alias G = the document) selects.
+-- The documents of TransID that Where (alias G = the document) selects; for an issue (IE) the internal receipts (II) too, which its BOM
+-- picker lists.
 CREATE PROCEDURE IM_spInside_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
     SET @IM_TransID = TransID;
@@ -129,10 +130,10 @@ BEGIN
         'IFNULL(v.DevTruckID, '''') AS DevTruckID, IFNULL(v.DevWeigh, '''') AS DevWeigh, '''' AS RefID, DATE_FORMAT(e.DocumentDate, ''%Y/%m'') AS PeriodID, ',
         '0 AS Inherited, e.CreatorID, e.CreatedDate ',
         'FROM GA_tblEntry e LEFT JOIN IM_tblEntry m ON m.MRowID = e.MRowID LEFT JOIN CL_tblObjectList o ON o.ObjectID = e.ObjectID ',
-        'LEFT JOIN GA_tblEntryDev v ON v.MRowID = e.MRowID AND v.SessionID = '''' WHERE e.TransID = ?) G ',
+        'LEFT JOIN GA_tblEntryDev v ON v.MRowID = e.MRowID AND v.SessionID = '''' WHERE e.TransID = ? OR (? = ''IE'' AND e.TransID = ''II'')) G ',
         IFNULL(`Where`, ''), ' ORDER BY G.DocumentDate, G.DocumentID');
     PREPARE IM_stmt FROM @IM_sql;
-    EXECUTE IM_stmt USING @IM_TransID;
+    EXECUTE IM_stmt USING @IM_TransID, @IM_TransID;
     DEALLOCATE PREPARE IM_stmt;
 END //
 

@@ -308,20 +308,34 @@ BEGIN
     END IF;
 END //
 
--- The lines of the internal receipts (II) picked under SessionID, as issue lines (IE) that take the same goods out again.
+-- The BOM picker of an issue (IE): IsLoad 0, the lines of the internal receipts (II) ticked under SessionID, each with its receipt's
+-- number (IIID) and the version of its product's norm (VerID), MRowID the line; IsLoad 1, the materials of the lines it kept (CZ's
+-- mRowID, with the version chosen in AbcID) by that version of the norm, for the line's quantity, as issue lines.
 CREATE PROCEDURE IM_spInsideItem_GII(IN SessionID VARCHAR(20), IN IsLoad BOOLEAN)
 BEGIN
     DROP TEMPORARY TABLE IF EXISTS IM_ttLines2;
-    CREATE TEMPORARY TABLE IM_ttLines2 AS
-    SELECT LEFT(REPLACE(UUID(), '-', ''), 20) AS RowID, '' AS MRowID, i.SOMRowID, i.MPMRowID, i.MOMRowID, i.EOMRowID, i.IRSRowID, i.SODRowID,
-           i.ItemID, i.ColorID, i.SizeID, i.AbcID, i.LotID, IF(IFNULL(IsLoad, 0), k.QtyUM1, i.QtyUM1) AS QtyUM1,
-           IF(IFNULL(IsLoad, 0), k.QtyUM2, i.QtyUM2) AS QtyUM2, IF(IFNULL(IsLoad, 0), k.QtyUM3, i.QtyUM3) AS QtyUM3, i.CostAmt, i.StoreID,
-           i.LocalID, i.IvmAcctID, i.OffAcctID, i.ProjID, i.JobID, i.CostID, i.MachineID, i.SpotID, i.Remark1, i.Remark2, i.IsFixed, i.IsImp,
-           i.IsScale, i.IdentityID, i.RdRowID, i.ViewF3ID, i.iRow, i.RowID AS dRowID, e.DocumentID
-      FROM IM_tblEntryItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID
-      LEFT JOIN CZ_tblItemList k ON k.SessionID = SessionID AND k.dRowID = i.RowID
-     WHERE e.TransID = 'II' AND ((IFNULL(IsLoad, 0) AND k.dRowID IS NOT NULL)
-        OR (NOT IFNULL(IsLoad, 0) AND EXISTS (SELECT 1 FROM CZ_tblSelectedList s WHERE s.SessionID = SessionID AND s.MRowID = i.MRowID)));
+    IF IFNULL(IsLoad, 0) THEN
+        CREATE TEMPORARY TABLE IM_ttLines2 AS
+        SELECT LEFT(REPLACE(UUID(), '-', ''), 20) AS RowID, '' AS MRowID, i.SOMRowID, i.MPMRowID, i.MOMRowID, '' AS EOMRowID, '' AS IRSRowID,
+               i.SODRowID, m.MItemID AS ItemID, m.MColorID AS ColorID, m.MSizeID AS SizeID, '' AS AbcID, '' AS LotID,
+               CAST(i.QtyUM1 * m.QtyUM1 * (1 + m.LossPer / 100) AS DECIMAL(18,4)) AS QtyUM1,
+               CAST(i.QtyUM1 * m.QtyUM2 * (1 + m.LossPer / 100) AS DECIMAL(18,4)) AS QtyUM2,
+               CAST(i.QtyUM1 * m.QtyUM3 * (1 + m.LossPer / 100) AS DECIMAL(18,4)) AS QtyUM3, CAST(0 AS DECIMAL(18,4)) AS CostAmt,
+               IFNULL(c.StoreID, '') AS StoreID, '' AS LocalID, IFNULL(c.IvmAcctID, '') AS IvmAcctID, '' AS OffAcctID, '' AS ProjID, '' AS JobID,
+               '' AS CostID, '' AS MachineID, '' AS SpotID, '' AS Remark1, '' AS Remark2, FALSE AS IsFixed, FALSE AS IsImp, FALSE AS IsScale,
+               '' AS IdentityID, '' AS RdRowID, i.ViewF3ID, ROW_NUMBER() OVER (ORDER BY i.iRow, m.iRow) AS iRow
+          FROM CZ_tblItemList k JOIN IM_tblEntryItem i ON i.RowID = k.mRowID
+          JOIN MM_tblNormM m ON m.MRowID = MM_fnNormID(i.ItemID, i.ColorID, i.SizeID, k.AbcID) LEFT JOIN CL_tblItemList c ON c.ItemID = m.MItemID
+         WHERE k.SessionID = SessionID;
+    ELSE
+        CREATE TEMPORARY TABLE IM_ttLines2 AS
+        SELECT i.RowID, i.RowID AS MRowID, i.SOMRowID, i.MPMRowID, i.MOMRowID, i.EOMRowID, i.IRSRowID, i.SODRowID, i.ItemID, i.ColorID, i.SizeID,
+               i.AbcID, i.LotID, i.QtyUM1, i.QtyUM2, i.QtyUM3, i.CostAmt, i.StoreID, i.LocalID, i.IvmAcctID, i.OffAcctID, i.ProjID, i.JobID,
+               i.CostID, i.MachineID, i.SpotID, i.Remark1, i.Remark2, i.IsFixed, i.IsImp, i.IsScale, i.IdentityID, i.RdRowID, i.ViewF3ID, i.iRow,
+               e.DocumentID AS IIID, IFNULL((SELECT n.VerID FROM MM_tblNorm n WHERE n.MRowID = MM_fnNormID(i.ItemID, i.ColorID, i.SizeID, '')), '') AS VerID
+          FROM IM_tblEntryItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID
+         WHERE e.TransID = 'II' AND EXISTS (SELECT 1 FROM CZ_tblSelectedList s WHERE s.SessionID = SessionID AND s.MRowID = i.MRowID);
+    END IF;
     CALL IM_spInsideItem_Out();
 END //
 

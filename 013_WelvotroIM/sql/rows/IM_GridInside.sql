@@ -23,3 +23,11 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 INSERT INTO AP_tblFindBar (FindID, DataFind, DataField, DataType, DataCaption1, DataCaption2, DataFunc, iRow) VALUES
 ('IIE', 'PeriodID', 'PeriodID', 4, N'Kỳ', 'Period', 'Like', 1), ('IIE', 'DocumentID', 'DocumentID', 4, N'Số chứng từ', 'Number', 'Like', 2),
 ('IIE', 'DocumentDate', 'DocumentDate', 3, N'Ngày', 'Date', '=', 3);
+-- The lines of IE's BOM picker (IM_frmInsideGII: IM_spInsideItem_GII), each product with the version of its norm (6 combo) to issue by.
+INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly, IsCount, IsFilterRow, IsGroupPanel, IsShowFooter) VALUES ('II2IE', N'Chọn dòng', 0, 0, 0, 0, 1);
+INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex, IsSum, IsAllowEdit, IsVisible) VALUES
+('II2IE', 'IIID', 'IIID', N'Số phiếu nhập', 100, 4, 0, '', 0, 0, 0, 1), ('II2IE', 'ItemID', 'ItemID', N'Mã hàng', 100, 4, 0, '', 1, 0, 0, 1),
+('II2IE', 'ItemName1', 'ItemName1', N'Tên hàng', 200, 4, 0, '', 2, 0, 0, 1), ('II2IE', 'ColorID', 'ColorID', N'Màu', 60, 4, 0, '', 3, 0, 0, 1),
+('II2IE', 'SizeID', 'SizeID', N'Cỡ', 60, 4, 0, '', 4, 0, 0, 1), ('II2IE', 'StoreID', 'StoreID', N'Kho', 70, 4, 0, '', 5, 0, 0, 1),
+('II2IE', 'UMID1', 'UMID1', N'ĐVT 1', 50, 4, 0, '', 6, 0, 0, 1), ('II2IE', 'QtyUM1', 'QtyUM1', N'Số lượng 1', 90, 2, 0, 'N2', 7, 1, 0, 1),
+('II2IE', 'VerID', 'VerID', N'Phiên bản ĐM', 80, 4, 6, '', 8, 0, 1, 1);
