@@ -1,4 +1,4 @@
-Imports DevExpress.XtraGrid.Views.Grid
+﻿Imports DevExpress.XtraGrid.Views.Grid
 Imports Welvotro.IM
 
 ' IM's screens from the menu and the rules their saves and calculations rest on: transfers write their stock lines out of one
@@ -86,12 +86,12 @@ Public Class IMTests
         End With
     End Function
 
-    ' Presses the button of box on screen and, in the picker it opens, ticks every document listed (or only the document numbered only) and
-    ' every line of them and takes them.
+    ' Presses the button of box (or the button box) on screen and, in the picker it opens, ticks every document listed (or only the
+    ' document numbered only) and every line of them and takes them.
     Private Shared Sub Pick(screen As Form, box As String, Optional only As String = Nothing)
         Dim timer As New Timer With {.Interval = 100}
         AddHandler timer.Tick, Sub()
-                                   For Each f In Application.OpenForms.OfType(Of IM_frmGet).Where(Function(g) g.Modal).ToArray()
+                                   For Each f In Application.OpenForms.OfType(Of JS_Form).Where(Function(g) g.Modal).ToArray()
                                        timer.Stop()
                                        Dim list = Session.Find(Of GridView)(f, "dgvList")
                                        For i = 0 To list.RowCount - 1
@@ -107,8 +107,8 @@ Public Class IMTests
                                    Next
                                End Sub
         timer.Start()
-        Dim edit = Session.Find(Of DevExpress.XtraEditors.ButtonEdit)(screen, box)
-        edit.PerformClick(edit.Properties.Buttons(0))
+        Dim edit = TryCast(Session.Find(Of Control)(screen, box), DevExpress.XtraEditors.ButtonEdit)
+        If edit Is Nothing Then Session.Press(screen, box) Else edit.PerformClick(edit.Properties.Buttons(0))
         timer.Dispose()
     End Sub
 
@@ -636,5 +636,65 @@ Public Class IMTests
         Pick(screen, "txtSOID", "T9MSO")
         Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
         Assert.Equal({Item & " " & S1 & " 3"}, Enumerable.Range(0, lines.RowCount).Select(Function(i) lines.GetRowCellValue(i, "ItemID") & " " & lines.GetRowCellValue(i, "StoreID") & " " & CDec(lines.GetRowCellValue(i, "QtyUM1")).ToString("0.##")))
+    End Sub
+
+    ' Each report's Print previews its template (FR_frmMaster) over the rows its procedure left: the item entered shows in it.
+    <Theory>
+    <InlineData("IM11")> <InlineData("IM12")> <InlineData("IM24")> <InlineData("IM46")> <InlineData("IM72")>
+    <InlineData("IM81")> <InlineData("IM86")> <InlineData("IM89")> <InlineData("IM91")> <InlineData("IM96")>
+    Public Sub Report_PrintPreviewsItsRows(code As String)
+        Clear()
+        Stock("II", S1, 10D, 1000D, Today)
+        Dim issue = CStr(Stock("IE", S1, 4D, 400D, Today).ListPosition()("MRowID"))
+        Select Case code
+            Case "IM81" : Move("IT", S1, S2, 2D)
+            Case "IM86" : Exec("UPDATE IM_tblEntryItem SET ProjID = 'T9MPJ' WHERE MRowID = '" & issue & "'")
+            Case "IM91"
+                Exec("DELETE FROM IM_tblConfirmItem WHERE MRowID = 'T9MCF'") : Exec("DELETE FROM IM_tblConfirm WHERE MRowID = 'T9MCF'")
+                Exec("INSERT INTO IM_tblConfirm (MRowID, EntryID, EntryDate, TransID, StoreID) VALUES ('T9MCF', 'T9MCF', CURDATE(), 'ID', '" & S1 & "')")
+                Exec("INSERT INTO IM_tblConfirmItem (RowID, MRowID, IVDRowID, StoreID, QtyUM1) SELECT 'T9MCF1', 'T9MCF', RowID, StoreID, 4 FROM IM_tblEntryItem WHERE MRowID = '" & issue & "'")
+            Case "IM46"
+                Dim rs As New IM_clsRequire With {.Trans = New JS_clsTrans With {.TransID = "IR"}, .iSave = 2, .SessionID = JS_Funs.JS_NewID}
+                rs.ListLoad(" WHERE (1=0)")
+                rs.ListAdd()
+                rs.ItemLoad(True)
+                Dim line = rs.ItemNew()
+                line("ItemID") = Item : line("StoreID") = S1 : line("QtyUM1") = 6D
+                Assert.True(rs.ItemSave() AndAlso rs.ListSave())
+        End Select
+        Dim screen = Session.Open(code)
+        Session.Find(Of AP.AP_ucPrintListed)(screen, "AP_ItemListed1").Text = Item
+        Using Session.Answer(DialogResult.OK)
+            Session.Press(screen, "btnPrint")
+        End Using
+        Dim texts As New List(Of String)
+        Dim walk As Action(Of Control) = Sub(c)
+                                             If TypeOf c Is DataGridView Then texts.AddRange(CType(c, DataGridView).Rows.Cast(Of DataGridViewRow).SelectMany(Function(r) r.Cells.Cast(Of DataGridViewCell).Select(Function(x) CStr(If(x.FormattedValue, "")))))
+                                             For Each child As Control In c.Controls
+                                                 walk(child)
+                                             Next
+                                         End Sub
+        walk(screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single())
+        Assert.Contains(Item, texts)
+    End Sub
+
+    ' IE's BOM picker lists the approved internal receipts of its object and brings in, for the lines ticked, the materials of their
+    ' product by the version of its norm: 5 received at 2 a piece with 10% loss give 11.
+    <Fact>
+    Public Sub BomPicker_OfAnIssue_BringsInTheMaterialsOfTheReceivedProductByItsNorm()
+        Clear()
+        Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1, UMID1, Factor1, iItem) VALUES ('T9IMM', 'Nguyên liệu thử', 'KG', 1, 1)")
+        Exec("DELETE FROM MM_tblNormM WHERE MRowID = 'T9MN'") : Exec("DELETE FROM MM_tblNorm WHERE MRowID = 'T9MN'")
+        Exec("INSERT INTO MM_tblNorm (MRowID, FItemID, VerID, iApp) VALUES ('T9MN', '" & Item & "', 'T9V', 3)")
+        Exec("INSERT INTO MM_tblNormM (RowID, MRowID, MItemID, QtyUM1, LossPer) VALUES ('T9MN1', 'T9MN', 'T9IMM', 2, 10)")
+        Exec("UPDATE GA_tblEntry SET ObjectID = 'T9MO', iApp = 3 WHERE MRowID = '" & CStr(Stock("II", S1, 5D, 500D, Today).ListPosition()("MRowID")) & "'")
+        Dim screen = Session.Open("IE")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "slkObjectID", "T9MO")
+        Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabDetail")
+        tabs.GetType().GetMethod("RaiseHeaderButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(tabs, {tabs.CustomHeaderButtons(0)})
+        Pick(screen, "btnBOM")
+        Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
+        Assert.Equal({"T9IMM 11"}, Enumerable.Range(0, lines.RowCount).Select(Function(i) lines.GetRowCellValue(i, "ItemID") & " " & CDec(lines.GetRowCellValue(i, "QtyUM1")).ToString("0.##")))
     End Sub
 End Class
