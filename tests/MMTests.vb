@@ -368,13 +368,8 @@ Public Class MMTests
         Exec("CALL MM_spMaster_Del('T38P10')")
     End Sub
 
-    ' The order reports run as grids on an order of 30 products taking 60 of the material, 50 issued to it and a receipt of 12 products
-    ' that used 24: 18 products still to receive (MM81), 26 used over the norm for the 12 (MM88), and the receipt's 12 listed (MM41).
-    <Theory>
-    <InlineData("MM81", "FItemID", "T38P", "QtyUM1OR", "18")>
-    <InlineData("MM41", "FItemID", "T38P", "QtyUM1", "12")>
-    <InlineData("MM88", "ItemID", "T38M", "QtyUM1D", "26")>
-    Public Sub OrderReport_ShowsWhatTheOrderReceivedAndHolds(code As String, key As String, value As String, field As String, expected As String)
+    ' An order of 30 products taking 60 of the material, 50 issued to it and a receipt of 12 products that used 24.
+    Private Shared Sub OrderReceived()
         Items()
         For Each t In {"IM_tblEntryItem", "MM_tblProductF", "MM_tblProductM"}
             Exec("DELETE FROM " & t & " WHERE MRowID IN ('T38E11', 'T38E12')")
@@ -386,6 +381,16 @@ Public Class MMTests
         Exec("INSERT INTO IM_tblEntryItem (RowID, MRowID, MOMRowID, ItemID, QtyUM1, IsInput) VALUES ('T38I11', 'T38E11', 'T38O11', '" & Material & "', 50, 0)")
         Exec("INSERT INTO MM_tblProductF (RowID, MRowID, MOMRowID, FItemID, QtyUM1) VALUES ('T38P12', 'T38E12', 'T38O11', '" & Product & "', 12)")
         Exec("INSERT INTO MM_tblProductM (RowID, MRowID, MOMRowID, MItemID, QtyUM1) VALUES ('T38U12', 'T38E12', 'T38O11', '" & Material & "', 24)")
+    End Sub
+
+    ' The order reports run as grids on OrderReceived's order: 18 products still to receive (MM81), 26 used over the norm for the 12
+    ' (MM88), and the receipt's 12 listed (MM41).
+    <Theory>
+    <InlineData("MM81", "FItemID", "T38P", "QtyUM1OR", "18")>
+    <InlineData("MM41", "FItemID", "T38P", "QtyUM1", "12")>
+    <InlineData("MM88", "ItemID", "T38M", "QtyUM1D", "26")>
+    Public Sub OrderReport_ShowsWhatTheOrderReceivedAndHolds(code As String, key As String, value As String, field As String, expected As String)
+        OrderReceived()
         Dim screen = Session.Open(code)
         Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date1 = Today
         Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date2 = Today
@@ -393,6 +398,58 @@ Public Class MMTests
         Dim rows = Session.Find(Of GridView)(screen, "dgbGrid")
         Dim row = Enumerable.Range(0, rows.RowCount).Single(Function(i) CStr(rows.GetRowCellValue(i, "MOID")) = "T38O-11" AndAlso CStr(rows.GetRowCellValue(i, key)) = value)
         Assert.Equal(expected, CDec(rows.GetRowCellValue(row, field)).ToString("0.##"))
+    End Sub
+
+    ' The reports' prints preview the rows each report wrote (its template over its table): on OrderReceived's order with 5 of its
+    ' material moved to another order, made on a request of 30 and with the product's norm (2.5 and 10 % loss), beside an open plan of
+    ' 10 products, each preview shows the line of the order, document, request or material with a known figure.
+    <Theory>
+    <InlineData("MM45", "T38E-12", "24")>
+    <InlineData("MM46", "T38O-11", "24")>
+    <InlineData("MM47", "T38V-13", "5")>
+    <InlineData("MM48", "T38E-12", "-9")>
+    <InlineData("MM67", Material, "27.5")>
+    <InlineData("MM76", "T38Q-13", "18")>
+    <InlineData("MM80", "T38O-11", "12")>
+    <InlineData("MM81", "T38O-11", "18")>
+    <InlineData("MM83", "T38O-11", "21")>
+    <InlineData("MM85", "T38E-11", "50")>
+    <InlineData("MM87", "T38E-12", "12")>
+    <InlineData("MM88", "T38O-11", "21")>
+    Public Sub ReportPrint_PreviewsTheReportsRows(code As String, key As String, value As String)
+        OrderReceived()
+        Norm()
+        Exec("REPLACE INTO MM_tblMove (MRowID, DocumentID, DocumentDate, TransID) VALUES ('T38V13', 'T38V-13', CURDATE(), 'MM')")
+        Exec("REPLACE INTO MM_tblMoveM (RowID, MRowID, MOMRowID1, MOMRowID2, MItemID, QtyUM1) VALUES ('T38W13', 'T38V13', 'T38O11', 'T38O13', '" & Material & "', 5)")
+        Exec("REPLACE INTO MM_tblRequire (MRowID, RequireID, RequireDate, TransID) VALUES ('T38Q13', 'T38Q-13', CURDATE(), 'MR')")
+        Exec("REPLACE INTO MM_tblRequireItem (RowID, MRowID, FItemID, QtyUM1) VALUES ('T38I13', 'T38Q13', '" & Product & "', 30)")
+        Exec("UPDATE MM_tblOrderF SET MRMRowID = 'T38Q13' WHERE RowID = 'T38F11'")
+        Exec("REPLACE INTO MM_tblMaster (MRowID, MasterID, MasterDate) VALUES ('T38P13', 'T38P-13', CURDATE())")
+        Exec("REPLACE INTO MM_tblMasterR (RowID, MRowID, ItemID, QtyUM1) VALUES ('T38R13', 'T38P13', '" & Product & "', 10)")
+        Try
+            Dim screen = Session.Open(code)
+            For Each period In screen.Controls.Find("AP_PeriodDate1", True).OfType(Of Welvotro.AP.AP_ucPeriodDate)
+                period.Date1 = Today
+                period.Date2 = Today
+            Next
+            Session.Press(screen, "btnPrint")
+            Dim preview = screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Last()
+            Dim texts As New List(Of String)
+            Dim walk As Action(Of Control) = Sub(c)
+                                                 If TypeOf c Is DataGridView Then texts.AddRange(CType(c, DataGridView).Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join(" ", r.Cells.Cast(Of DataGridViewCell).Select(Function(x) CStr(If(x.FormattedValue, ""))))))
+                                                 For Each child As Control In c.Controls
+                                                     walk(child)
+                                                 Next
+                                             End Sub
+            walk(preview)
+            Assert.Contains(texts, Function(t) t.Contains(key) AndAlso t.Split(" "c).Contains(value))
+        Finally
+            Exec("DELETE FROM MM_tblMoveM WHERE MRowID = 'T38V13'")
+            Exec("DELETE FROM MM_tblMove WHERE MRowID = 'T38V13'")
+            Exec("DELETE FROM MM_tblRequireItem WHERE MRowID = 'T38Q13'")
+            Exec("DELETE FROM MM_tblRequire WHERE MRowID = 'T38Q13'")
+            Exec("CALL MM_spMaster_Del('T38P13')")
+        End Try
     End Sub
 
     ' MN's tools: the material page's Tool button shows them, and the tree's approval approves every version of the product.
