@@ -1,4 +1,4 @@
-﻿Imports DevExpress.XtraGrid.Views.Grid
+Imports DevExpress.XtraGrid.Views.Grid
 
 ' MM's production screens as the user drives them: the norm MN (a product's materials), the norm margins MNR, the stock check
 ' MEQ, the clearing of an order's materials MOC, the data check MM91, the wage prices in the norms MNJ, the production follow-up
@@ -649,15 +649,23 @@ Public Class MMTests
         Assert.Equal({Product & "|30"}, Enumerable.Range(0, lines.RowCount).Select(Function(i) lines.GetRowCellValue(i, "FItemID") & "|" & CDec(lines.GetRowCellValue(i, "QtyUM1")).ToString("0")))
     End Sub
 
-    ' MO's and MR's plan pickers (their tools' plan number button): the approved plan is listed, its line still to take is offered, and
-    ' the line ticked comes in as the document's product line.
+    ' MO's and MR's plan pickers (their tools' plan number button): the approved plan is listed, its line still to take is offered, split
+    ' into production and outsourcing (the product's group outsourced: 50 to outsource, 20 taken by an outsourcing order or request, 30
+    ' left), and the line ticked comes in as the document's product line.
     <Theory>
     <InlineData("MO", "dgvItemF")>
     <InlineData("MR", "dgvItem")>
     Public Sub PlanPicker_ListsTheApprovedPlanAndTheDocumentTakesItsLine(code As String, grid As String)
         Items()
+        Exec("INSERT IGNORE INTO CL_tblItemGrp (ItemGrpID, ItemGrpName1, iSplitMP) VALUES ('T38GO', 'Gia công thử', 3)")
+        Exec("UPDATE CL_tblItemList SET ItemGrpID = 'T38GO' WHERE ItemID = '" & Product & "'")
         Exec("REPLACE INTO MM_tblMaster (MRowID, MasterID, MasterDate, BranchID, iApp) VALUES ('T38PG', 'T38P-G', CURDATE(), '" & JS_BranchID & "', 3)")
         Exec("REPLACE INTO MM_tblMasterR (RowID, MRowID, ItemID, QtyUM1, DevDate) VALUES ('T38RG', 'T38PG', '" & Product & "', 50, CURDATE())")
+        Exec("REPLACE INTO MM_tblOrder (MRowID, OrderID, OrderDate, TransID) VALUES ('T38OH', 'T38O-H', CURDATE(), 'OO')")
+        Exec("REPLACE INTO MM_tblOrderF (RowID, MRowID, MPMRowID, FItemID, QtyUM1) VALUES ('T38FH', 'T38OH', 'T38PG', '" & Product & "', 20)")
+        Exec("REPLACE INTO MM_tblRequire (MRowID, RequireID, RequireDate, TransID) VALUES ('T38QH', 'T38Q-H', CURDATE(), 'OR')")
+        Exec("REPLACE INTO MM_tblRequireItem (RowID, MRowID, MPMRowID, FItemID, QtyUM1) VALUES ('T38IH', 'T38QH', 'T38PG', '" & Product & "', 20)")
+        Dim split = ""
         Dim screen = Session.Open(code)
         Session.Press(Session.Find(Of Control)(screen, "JS_ActionBar1"), "btnAdd")
         Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabDetail")
@@ -667,16 +675,22 @@ Public Class MMTests
                                           Dim plans = Session.Find(Of GridView)(f, "dgvList")
                                           plans.SelectRow(Enumerable.Range(0, plans.RowCount).Single(Function(i) CStr(plans.GetRowCellValue(i, "MasterID")) = "T38P-G"))
                                           Session.Press(f, "btnGrid")
-                                          Session.Find(Of JS_GridBanded)(f, "dgvItem").CheckSelection.SelectRow(0, True)
+                                          Dim offered = Session.Find(Of JS_GridBanded)(f, "dgvItem")
+                                          split = String.Join(" ", {"MP1", code & "1", "RM1", "MP2", code & "2", "RM2"}.Select(Function(c) CDec(offered.GetRowCellValue(0, "QtyUM1" & c)).ToString("0")))
+                                          offered.CheckSelection.SelectRow(0, True)
                                           Session.Press(f, "btnPivot")
                                       End Sub
         Try
             If code = "MO" Then OnDialog(Of MM.MM_frmOrderGMP)(Sub() box.PerformClick(box.Properties.Buttons(0)), pick) Else OnDialog(Of MM.MM_frmRequireGMP)(Sub() box.PerformClick(box.Properties.Buttons(0)), pick)
         Finally
+            For Each t In {"MM_tblOrderF WHERE RowID = 'T38FH'", "MM_tblOrder WHERE MRowID = 'T38OH'", "MM_tblRequireItem WHERE RowID = 'T38IH'", "MM_tblRequire WHERE MRowID = 'T38QH'"}
+                Exec("DELETE FROM " & t)
+            Next
             Exec("CALL MM_spMaster_Del('T38PG')")
         End Try
+        Assert.Equal("0 0 0 50 20 30", split)
         Dim lines = Session.Find(Of GridView)(screen, grid)
-        Assert.Equal({Product & "|50"}, Enumerable.Range(0, lines.RowCount).Select(Function(i) lines.GetRowCellValue(i, "FItemID") & "|" & CDec(lines.GetRowCellValue(i, "QtyUM1")).ToString("0")))
+        Assert.Equal({Product & "|30"}, Enumerable.Range(0, lines.RowCount).Select(Function(i) lines.GetRowCellValue(i, "FItemID") & "|" & CDec(lines.GetRowCellValue(i, "QtyUM1")).ToString("0")))
     End Sub
 
     ' MO's request picker (its tools' request number button): the approved request is listed, and its line ticked comes in as the

@@ -24,8 +24,10 @@ BEGIN
     DROP TEMPORARY TABLE IF EXISTS MM_tmpGetOF;
 END //
 
--- The plans' product lines still to order: IsLoad 0 those of the plans picked under SessionID (CZ_tblSelectedList); IsLoad 1 those
--- picked (CZ_tblItemList: MPMRowID, SODRowID, ViewI3ID, AbcID the version) or of the plan numbered SessionID.
+-- The plans' product lines still to order: IsLoad 0 those of the plans picked under SessionID (CZ_tblSelectedList), each split into
+-- production (1) and outsourcing (2) as the detailed plan splits what is to make (its item group's iSplitMP 3 outsourced, else made in
+-- house): planned (MP), ordered by the production (MO) or outsourcing orders (OO) and left (RM); IsLoad 1 those picked (CZ_tblItemList:
+-- MPMRowID, SODRowID, ViewI3ID, AbcID the version) or of the plan numbered SessionID.
 CREATE PROCEDURE MM_spOrderF_GMP(IN SessionID VARCHAR(20), IN TransID VARCHAR(10), IN StageID VARCHAR(50), IN IsLoad BOOLEAN)
 BEGIN
     DROP TEMPORARY TABLE IF EXISTS MM_tmpGetOF;
@@ -34,16 +36,23 @@ BEGIN
            r.ColorID AS FColorID, r.SizeID AS FSizeID, r.VerID, r.DevDate, CONCAT(r.ItemID, '|', r.ColorID, '|', r.SizeID) AS ViewI3ID,
            SUM(r.QtyUM1) AS QtyUM1MP,
            (SELECT IFNULL(SUM(f.QtyUM1), 0) FROM MM_tblOrderF f WHERE f.MPMRowID = r.MRowID AND f.SODRowID = r.SODRowID AND f.FItemID = r.ItemID
-               AND f.FColorID = r.ColorID AND f.FSizeID = r.SizeID AND f.IsScrap = 0) AS QtyUM1MO, CAST(0 AS DECIMAL(18,4)) AS QtyUM1
+               AND f.FColorID = r.ColorID AND f.FSizeID = r.SizeID AND f.IsScrap = 0) AS QtyUM1MO,
+           (SELECT IFNULL(SUM(f.QtyUM1), 0) FROM MM_tblOrderF f JOIN MM_tblOrder o ON o.MRowID = f.MRowID WHERE o.TransID = 'OO'
+               AND f.MPMRowID = r.MRowID AND f.SODRowID = r.SODRowID AND f.FItemID = r.ItemID AND f.FColorID = r.ColorID
+               AND f.FSizeID = r.SizeID AND f.IsScrap = 0) AS QtyUM1MO2, CAST(0 AS DECIMAL(18,4)) AS QtyUM1
       FROM MM_tblMasterR r JOIN MM_tblMaster p ON p.MRowID = r.MRowID
      WHERE (NOT IFNULL(IsLoad, 0) AND r.MRowID IN (SELECT l.MRowID FROM CZ_tblSelectedList l WHERE l.SessionID = SessionID))
         OR (IFNULL(IsLoad, 0) AND (p.MasterID = SessionID OR r.MRowID IN (SELECT z.MPMRowID FROM CZ_tblItemList z WHERE z.SessionID = SessionID)))
      GROUP BY p.MasterID, p.MasterDate, r.MRowID, r.SOMRowID, r.SODRowID, r.ItemID, r.ColorID, r.SizeID, r.VerID, r.DevDate;
     UPDATE MM_tmpGetOF g SET g.QtyUM1 = g.QtyUM1MP - g.QtyUM1MO;
     IF NOT IFNULL(IsLoad, 0) THEN
-        SELECT g.*, g.QtyUM1 AS QtyUM1RM, IFNULL(c.ItemName1, '') AS ItemName1, IFNULL(c.UMID1, '') AS UMID1, IFNULL(c.StageID, '') AS StageID
-          FROM MM_tmpGetOF g LEFT JOIN CL_tblItemList c ON c.ItemID = g.FItemID
-         WHERE g.QtyUM1 > 0 ORDER BY g.MPID, g.FItemID, g.FColorID, g.FSizeID;
+        SELECT q.*, q.QtyUM1MP1 - q.QtyUM1MO1 AS QtyUM1RM1, q.QtyUM1MP2 - q.QtyUM1MO2 AS QtyUM1RM2
+          FROM (SELECT g.*, g.QtyUM1 AS QtyUM1RM, IFNULL(c.ItemName1, '') AS ItemName1, IFNULL(c.UMID1, '') AS UMID1,
+                       IFNULL(c.StageID, '') AS StageID, IF(IFNULL(t.iSplitMP, 0) = 3, 0, g.QtyUM1MP) AS QtyUM1MP1,
+                       g.QtyUM1MO - g.QtyUM1MO2 AS QtyUM1MO1, IF(IFNULL(t.iSplitMP, 0) = 3, g.QtyUM1MP, 0) AS QtyUM1MP2
+                  FROM MM_tmpGetOF g LEFT JOIN CL_tblItemList c ON c.ItemID = g.FItemID LEFT JOIN CL_tblItemGrp t ON t.ItemGrpID = c.ItemGrpID
+                 WHERE g.QtyUM1 > 0) q
+         ORDER BY q.MPID, q.FItemID, q.FColorID, q.FSizeID;
         DROP TEMPORARY TABLE IF EXISTS MM_tmpGetOF;
     ELSE
         CALL MM_spOrderF_GetOut(SessionID);

@@ -25,7 +25,8 @@ BEGIN
     DROP TEMPORARY TABLE IF EXISTS MM_tmpGetRQ;
 END //
 
--- The plans' product lines still to request: IsLoad 0 those of the plans picked under SessionID (CZ_tblSelectedList), IsLoad 1 those
+-- The plans' product lines still to request: IsLoad 0 those of the plans picked under SessionID (CZ_tblSelectedList), split into
+-- production (1) and outsourcing (2) as MM_spOrderF_GMP's, requested by the production (MR) or outsourcing requests (OR); IsLoad 1 those
 -- picked or of the plan numbered SessionID.
 CREATE PROCEDURE MM_spRequireItem_GMP(IN SessionID VARCHAR(20), IN TransID VARCHAR(10), IN StageID VARCHAR(50), IN IsLoad BOOLEAN)
 BEGIN
@@ -35,16 +36,23 @@ BEGIN
            r.ColorID AS FColorID, r.SizeID AS FSizeID, r.VerID, r.DevDate, CONCAT(r.ItemID, '|', r.ColorID, '|', r.SizeID) AS ViewI3ID,
            SUM(r.QtyUM1) AS QtyUM1MP,
            (SELECT IFNULL(SUM(i.QtyUM1), 0) FROM MM_tblRequireItem i WHERE i.MPMRowID = r.MRowID AND i.SODRowID = r.SODRowID
-               AND i.FItemID = r.ItemID AND i.FColorID = r.ColorID AND i.FSizeID = r.SizeID) AS QtyUM1MR, CAST(0 AS DECIMAL(18,4)) AS QtyUM1
+               AND i.FItemID = r.ItemID AND i.FColorID = r.ColorID AND i.FSizeID = r.SizeID) AS QtyUM1MR,
+           (SELECT IFNULL(SUM(i.QtyUM1), 0) FROM MM_tblRequireItem i JOIN MM_tblRequire h ON h.MRowID = i.MRowID WHERE h.TransID = 'OR'
+               AND i.MPMRowID = r.MRowID AND i.SODRowID = r.SODRowID AND i.FItemID = r.ItemID AND i.FColorID = r.ColorID
+               AND i.FSizeID = r.SizeID) AS QtyUM1MR2, CAST(0 AS DECIMAL(18,4)) AS QtyUM1
       FROM MM_tblMasterR r JOIN MM_tblMaster p ON p.MRowID = r.MRowID
      WHERE (NOT IFNULL(IsLoad, 0) AND r.MRowID IN (SELECT l.MRowID FROM CZ_tblSelectedList l WHERE l.SessionID = SessionID))
         OR (IFNULL(IsLoad, 0) AND (p.MasterID = SessionID OR r.MRowID IN (SELECT z.MPMRowID FROM CZ_tblItemList z WHERE z.SessionID = SessionID)))
      GROUP BY p.MasterID, p.MasterDate, r.MRowID, r.SOMRowID, r.SODRowID, r.ItemID, r.ColorID, r.SizeID, r.VerID, r.DevDate;
     UPDATE MM_tmpGetRQ g SET g.QtyUM1 = g.QtyUM1MP - g.QtyUM1MR;
     IF NOT IFNULL(IsLoad, 0) THEN
-        SELECT g.*, g.QtyUM1 AS QtyUM1RM, IFNULL(c.ItemName1, '') AS ItemName1, IFNULL(c.UMID1, '') AS UMID1, IFNULL(c.StageID, '') AS StageID
-          FROM MM_tmpGetRQ g LEFT JOIN CL_tblItemList c ON c.ItemID = g.FItemID
-         WHERE g.QtyUM1 > 0 ORDER BY g.MPID, g.FItemID, g.FColorID, g.FSizeID;
+        SELECT q.*, q.QtyUM1MP1 - q.QtyUM1MR1 AS QtyUM1RM1, q.QtyUM1MP2 - q.QtyUM1MR2 AS QtyUM1RM2
+          FROM (SELECT g.*, g.QtyUM1 AS QtyUM1RM, IFNULL(c.ItemName1, '') AS ItemName1, IFNULL(c.UMID1, '') AS UMID1,
+                       IFNULL(c.StageID, '') AS StageID, IF(IFNULL(t.iSplitMP, 0) = 3, 0, g.QtyUM1MP) AS QtyUM1MP1,
+                       g.QtyUM1MR - g.QtyUM1MR2 AS QtyUM1MR1, IF(IFNULL(t.iSplitMP, 0) = 3, g.QtyUM1MP, 0) AS QtyUM1MP2
+                  FROM MM_tmpGetRQ g LEFT JOIN CL_tblItemList c ON c.ItemID = g.FItemID LEFT JOIN CL_tblItemGrp t ON t.ItemGrpID = c.ItemGrpID
+                 WHERE g.QtyUM1 > 0) q
+         ORDER BY q.MPID, q.FItemID, q.FColorID, q.FSizeID;
         DROP TEMPORARY TABLE IF EXISTS MM_tmpGetRQ;
     ELSE
         CALL MM_spRequireItem_GetOut(SessionID);
