@@ -1,4 +1,4 @@
-﻿Imports DevExpress.XtraGrid.Views.Grid
+Imports DevExpress.XtraGrid.Views.Grid
 
 ' MM's production screens as the user drives them: the norm MN (a product's materials), the norm margins MNR, the stock check
 ' MEQ, the clearing of an order's materials MOC, the data check MM91, the wage prices in the norms MNJ, the production follow-up
@@ -368,13 +368,8 @@ Public Class MMTests
         Exec("CALL MM_spMaster_Del('T38P10')")
     End Sub
 
-    ' The order reports run as grids on an order of 30 products taking 60 of the material, 50 issued to it and a receipt of 12 products
-    ' that used 24: 18 products still to receive (MM81), 26 used over the norm for the 12 (MM88), and the receipt's 12 listed (MM41).
-    <Theory>
-    <InlineData("MM81", "FItemID", "T38P", "QtyUM1OR", "18")>
-    <InlineData("MM41", "FItemID", "T38P", "QtyUM1", "12")>
-    <InlineData("MM88", "ItemID", "T38M", "QtyUM1D", "26")>
-    Public Sub OrderReport_ShowsWhatTheOrderReceivedAndHolds(code As String, key As String, value As String, field As String, expected As String)
+    ' An order of 30 products taking 60 of the material, 50 issued to it and a receipt of 12 products that used 24.
+    Private Shared Sub OrderReceived()
         Items()
         For Each t In {"IM_tblEntryItem", "MM_tblProductF", "MM_tblProductM"}
             Exec("DELETE FROM " & t & " WHERE MRowID IN ('T38E11', 'T38E12')")
@@ -386,6 +381,16 @@ Public Class MMTests
         Exec("INSERT INTO IM_tblEntryItem (RowID, MRowID, MOMRowID, ItemID, QtyUM1, IsInput) VALUES ('T38I11', 'T38E11', 'T38O11', '" & Material & "', 50, 0)")
         Exec("INSERT INTO MM_tblProductF (RowID, MRowID, MOMRowID, FItemID, QtyUM1) VALUES ('T38P12', 'T38E12', 'T38O11', '" & Product & "', 12)")
         Exec("INSERT INTO MM_tblProductM (RowID, MRowID, MOMRowID, MItemID, QtyUM1) VALUES ('T38U12', 'T38E12', 'T38O11', '" & Material & "', 24)")
+    End Sub
+
+    ' The order reports run as grids on OrderReceived's order: 18 products still to receive (MM81), 26 used over the norm for the 12
+    ' (MM88), and the receipt's 12 listed (MM41).
+    <Theory>
+    <InlineData("MM81", "FItemID", "T38P", "QtyUM1OR", "18")>
+    <InlineData("MM41", "FItemID", "T38P", "QtyUM1", "12")>
+    <InlineData("MM88", "ItemID", "T38M", "QtyUM1D", "26")>
+    Public Sub OrderReport_ShowsWhatTheOrderReceivedAndHolds(code As String, key As String, value As String, field As String, expected As String)
+        OrderReceived()
         Dim screen = Session.Open(code)
         Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date1 = Today
         Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date2 = Today
@@ -393,6 +398,58 @@ Public Class MMTests
         Dim rows = Session.Find(Of GridView)(screen, "dgbGrid")
         Dim row = Enumerable.Range(0, rows.RowCount).Single(Function(i) CStr(rows.GetRowCellValue(i, "MOID")) = "T38O-11" AndAlso CStr(rows.GetRowCellValue(i, key)) = value)
         Assert.Equal(expected, CDec(rows.GetRowCellValue(row, field)).ToString("0.##"))
+    End Sub
+
+    ' The reports' prints preview the rows each report wrote (its template over its table): on OrderReceived's order with 5 of its
+    ' material moved to another order, made on a request of 30 and with the product's norm (2.5 and 10 % loss), beside an open plan of
+    ' 10 products, each preview shows the line of the order, document, request or material with a known figure.
+    <Theory>
+    <InlineData("MM45", "T38E-12", "24")>
+    <InlineData("MM46", "T38O-11", "24")>
+    <InlineData("MM47", "T38V-13", "5")>
+    <InlineData("MM48", "T38E-12", "-9")>
+    <InlineData("MM67", Material, "27.5")>
+    <InlineData("MM76", "T38Q-13", "18")>
+    <InlineData("MM80", "T38O-11", "12")>
+    <InlineData("MM81", "T38O-11", "18")>
+    <InlineData("MM83", "T38O-11", "21")>
+    <InlineData("MM85", "T38E-11", "50")>
+    <InlineData("MM87", "T38E-12", "12")>
+    <InlineData("MM88", "T38O-11", "21")>
+    Public Sub ReportPrint_PreviewsTheReportsRows(code As String, key As String, value As String)
+        OrderReceived()
+        Norm()
+        Exec("REPLACE INTO MM_tblMove (MRowID, DocumentID, DocumentDate, TransID) VALUES ('T38V13', 'T38V-13', CURDATE(), 'MM')")
+        Exec("REPLACE INTO MM_tblMoveM (RowID, MRowID, MOMRowID1, MOMRowID2, MItemID, QtyUM1) VALUES ('T38W13', 'T38V13', 'T38O11', 'T38O13', '" & Material & "', 5)")
+        Exec("REPLACE INTO MM_tblRequire (MRowID, RequireID, RequireDate, TransID) VALUES ('T38Q13', 'T38Q-13', CURDATE(), 'MR')")
+        Exec("REPLACE INTO MM_tblRequireItem (RowID, MRowID, FItemID, QtyUM1) VALUES ('T38I13', 'T38Q13', '" & Product & "', 30)")
+        Exec("UPDATE MM_tblOrderF SET MRMRowID = 'T38Q13' WHERE RowID = 'T38F11'")
+        Exec("REPLACE INTO MM_tblMaster (MRowID, MasterID, MasterDate) VALUES ('T38P13', 'T38P-13', CURDATE())")
+        Exec("REPLACE INTO MM_tblMasterR (RowID, MRowID, ItemID, QtyUM1) VALUES ('T38R13', 'T38P13', '" & Product & "', 10)")
+        Try
+            Dim screen = Session.Open(code)
+            For Each period In screen.Controls.Find("AP_PeriodDate1", True).OfType(Of Welvotro.AP.AP_ucPeriodDate)
+                period.Date1 = Today
+                period.Date2 = Today
+            Next
+            Session.Press(screen, "btnPrint")
+            Dim preview = screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Last()
+            Dim texts As New List(Of String)
+            Dim walk As Action(Of Control) = Sub(c)
+                                                 If TypeOf c Is DataGridView Then texts.AddRange(CType(c, DataGridView).Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join(" ", r.Cells.Cast(Of DataGridViewCell).Select(Function(x) CStr(If(x.FormattedValue, ""))))))
+                                                 For Each child As Control In c.Controls
+                                                     walk(child)
+                                                 Next
+                                             End Sub
+            walk(preview)
+            Assert.Contains(texts, Function(t) t.Contains(key) AndAlso t.Split(" "c).Contains(value))
+        Finally
+            Exec("DELETE FROM MM_tblMoveM WHERE MRowID = 'T38V13'")
+            Exec("DELETE FROM MM_tblMove WHERE MRowID = 'T38V13'")
+            Exec("DELETE FROM MM_tblRequireItem WHERE MRowID = 'T38Q13'")
+            Exec("DELETE FROM MM_tblRequire WHERE MRowID = 'T38Q13'")
+            Exec("CALL MM_spMaster_Del('T38P13')")
+        End Try
     End Sub
 
     ' MN's tools: the material page's Tool button shows them, and the tree's approval approves every version of the product.
@@ -592,15 +649,23 @@ Public Class MMTests
         Assert.Equal({Product & "|30"}, Enumerable.Range(0, lines.RowCount).Select(Function(i) lines.GetRowCellValue(i, "FItemID") & "|" & CDec(lines.GetRowCellValue(i, "QtyUM1")).ToString("0")))
     End Sub
 
-    ' MO's and MR's plan pickers (their tools' plan number button): the approved plan is listed, its line still to take is offered, and
-    ' the line ticked comes in as the document's product line.
+    ' MO's and MR's plan pickers (their tools' plan number button): the approved plan is listed, its line still to take is offered, split
+    ' into production and outsourcing (the product's group outsourced: 50 to outsource, 20 taken by an outsourcing order or request, 30
+    ' left), and the line ticked comes in as the document's product line.
     <Theory>
     <InlineData("MO", "dgvItemF")>
     <InlineData("MR", "dgvItem")>
     Public Sub PlanPicker_ListsTheApprovedPlanAndTheDocumentTakesItsLine(code As String, grid As String)
         Items()
+        Exec("INSERT IGNORE INTO CL_tblItemGrp (ItemGrpID, ItemGrpName1, iSplitMP) VALUES ('T38GO', 'Gia công thử', 3)")
+        Exec("UPDATE CL_tblItemList SET ItemGrpID = 'T38GO' WHERE ItemID = '" & Product & "'")
         Exec("REPLACE INTO MM_tblMaster (MRowID, MasterID, MasterDate, BranchID, iApp) VALUES ('T38PG', 'T38P-G', CURDATE(), '" & JS_BranchID & "', 3)")
         Exec("REPLACE INTO MM_tblMasterR (RowID, MRowID, ItemID, QtyUM1, DevDate) VALUES ('T38RG', 'T38PG', '" & Product & "', 50, CURDATE())")
+        Exec("REPLACE INTO MM_tblOrder (MRowID, OrderID, OrderDate, TransID) VALUES ('T38OH', 'T38O-H', CURDATE(), 'OO')")
+        Exec("REPLACE INTO MM_tblOrderF (RowID, MRowID, MPMRowID, FItemID, QtyUM1) VALUES ('T38FH', 'T38OH', 'T38PG', '" & Product & "', 20)")
+        Exec("REPLACE INTO MM_tblRequire (MRowID, RequireID, RequireDate, TransID) VALUES ('T38QH', 'T38Q-H', CURDATE(), 'OR')")
+        Exec("REPLACE INTO MM_tblRequireItem (RowID, MRowID, MPMRowID, FItemID, QtyUM1) VALUES ('T38IH', 'T38QH', 'T38PG', '" & Product & "', 20)")
+        Dim split = ""
         Dim screen = Session.Open(code)
         Session.Press(Session.Find(Of Control)(screen, "JS_ActionBar1"), "btnAdd")
         Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabDetail")
@@ -610,16 +675,22 @@ Public Class MMTests
                                           Dim plans = Session.Find(Of GridView)(f, "dgvList")
                                           plans.SelectRow(Enumerable.Range(0, plans.RowCount).Single(Function(i) CStr(plans.GetRowCellValue(i, "MasterID")) = "T38P-G"))
                                           Session.Press(f, "btnGrid")
-                                          Session.Find(Of JS_GridBanded)(f, "dgvItem").CheckSelection.SelectRow(0, True)
+                                          Dim offered = Session.Find(Of JS_GridBanded)(f, "dgvItem")
+                                          split = String.Join(" ", {"MP1", code & "1", "RM1", "MP2", code & "2", "RM2"}.Select(Function(c) CDec(offered.GetRowCellValue(0, "QtyUM1" & c)).ToString("0")))
+                                          offered.CheckSelection.SelectRow(0, True)
                                           Session.Press(f, "btnPivot")
                                       End Sub
         Try
             If code = "MO" Then OnDialog(Of MM.MM_frmOrderGMP)(Sub() box.PerformClick(box.Properties.Buttons(0)), pick) Else OnDialog(Of MM.MM_frmRequireGMP)(Sub() box.PerformClick(box.Properties.Buttons(0)), pick)
         Finally
+            For Each t In {"MM_tblOrderF WHERE RowID = 'T38FH'", "MM_tblOrder WHERE MRowID = 'T38OH'", "MM_tblRequireItem WHERE RowID = 'T38IH'", "MM_tblRequire WHERE MRowID = 'T38QH'"}
+                Exec("DELETE FROM " & t)
+            Next
             Exec("CALL MM_spMaster_Del('T38PG')")
         End Try
+        Assert.Equal("0 0 0 50 20 30", split)
         Dim lines = Session.Find(Of GridView)(screen, grid)
-        Assert.Equal({Product & "|50"}, Enumerable.Range(0, lines.RowCount).Select(Function(i) lines.GetRowCellValue(i, "FItemID") & "|" & CDec(lines.GetRowCellValue(i, "QtyUM1")).ToString("0")))
+        Assert.Equal({Product & "|30"}, Enumerable.Range(0, lines.RowCount).Select(Function(i) lines.GetRowCellValue(i, "FItemID") & "|" & CDec(lines.GetRowCellValue(i, "QtyUM1")).ToString("0")))
     End Sub
 
     ' MO's request picker (its tools' request number button): the approved request is listed, and its line ticked comes in as the
