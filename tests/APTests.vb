@@ -73,7 +73,7 @@ Public Class APTests
     End Sub
 
     <Fact>
-    Public Sub TemplateReport_ShowsThePeriodsRowsOnTheGridAndInThePivot()
+    Public Sub TemplateReport_ShowsThePeriodsRowsOnTheGridInThePivotAndInPrint()
         Exec("DELETE FROM AP_tblTemplate WHERE TemplateID = 'APR1'")
         Exec("INSERT INTO AP_tblTemplate (TemplateID, TemplateName, EntryDate, Amount, BranchID) VALUES ('APR1', 'Báo cáo', CURDATE(), 77, '" & JS_BranchID & "')")
         Dim screen = Session.Open("TEMP1")
@@ -86,6 +86,10 @@ Public Class APTests
         IO.File.Delete(pivot)
         Session.Press(screen, "btnPivot")
         Assert.Contains("APR1", SheetText(pivot))
+        Session.Press(screen, "btnPrint")
+        Dim preview = screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Last()
+        Dim pages = Session.Find(Of Control)(preview, "prcFastReport").Controls(0).Controls.OfType(Of DataGridView)()
+        Assert.Contains(pages.SelectMany(Function(g) CType(g.DataSource, DataTable).Rows.Cast(Of DataRow)), Function(r) r.ItemArray.Contains("APR1"))
     End Sub
 
     <Fact>
