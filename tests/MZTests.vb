@@ -209,14 +209,18 @@ Public Class MZTests
         Assert.Empty(Session.Find(Of Welvotro.GA.GA_clsEntry)(screen, "List").DetailData.Select("JobID = 'J9Z'"))
     End Sub
 
-    ' MZ51: of T9ZP's 1000 finished in 2026/07 (600, 300, 100 by element), 50 was unfinished at the start and 60 is at the end, so the
-    ' period's costs are 620, 290, 100; 10 units cost 100 each, 1200 a box of 12.
-    <Fact>
-    Public Sub RealCostReport_ShowsThePeriodsCostsBetweenTheUnfinishedAtEitherEnd()
+    Private Shared Sub Costs()
         Clear()
         Exec("INSERT INTO MZ_tblRealCost (Date1, Date2, JobID, ItemID, QtyUM1, CostAmt1, CostAmt2, CostAmt7) VALUES ('2026-07-01', '2026-07-31', 'J9Z', '" & Product & "', 10, 600, 300, 100)")
         Exec("REPLACE INTO MZ_tblUnfinished (MRowID, PeriodID) VALUES ('T9ZU6', '2026/06'), ('T9ZU7', '2026/07')")
         Exec("INSERT INTO MZ_tblUnfinishedF (MRowID, FItemID, JobID, QtyUM1U, CostAmt1, CostAmt2) VALUES ('T9ZU6', '" & Product & "', 'J9Z', 2, 40, 10), ('T9ZU7', '" & Product & "', 'J9Z', 3, 60, 0)")
+    End Sub
+
+    ' MZ51: of T9ZP's 1000 finished in 2026/07 (600, 300, 100 by element), 50 was unfinished at the start and 60 is at the end, so the
+    ' period's costs are 620, 290, 100; 10 units cost 100 each, 1200 a box of 12.
+    <Fact>
+    Public Sub RealCostReport_ShowsThePeriodsCostsBetweenTheUnfinishedAtEitherEnd()
+        Costs()
         Dim screen = Session.Open("MZ51")
         CallByName(Session.Find(Of Object)(screen, "AP_PeriodDate1"), "PeriodID", CallType.Let, "2026/07")
         Session.Press(screen, "btnGrid")
@@ -244,5 +248,38 @@ Public Class MZTests
         End Using
         Assert.Equal({"6 J9Z"}, Rows("SELECT CONCAT(ROUND(f.QtyUM1U), ' ', f.JobID) FROM MZ_tblUnfinishedF f JOIN MZ_tblUnfinished u ON u.MRowID = f.MRowID " &
             "WHERE u.Memo1 = 'T9Z' AND f.FItemID = '" & Product & "'"))
+    End Sub
+
+    ' Each report's Print previews its template (ReportID the menu code, or code.1 by the default option) over the rows its procedure
+    ' wrote for 2026/07: MZ51's costs, with 600 of J9Z's materials in the journal and 7 units of T9ZP received from J9Z (T9ZPN-1).
+    <Theory>
+    <InlineData("MZ52", "Nguyên vật liệu trực tiếp 40 620 60 600")>
+    <InlineData("MZ54", "CAI 2 11 10 3 50 1010 1000 60")>
+    <InlineData("MZ56", "Nguyên vật liệu trực tiếp T9ZP Áo thử 10 600")>
+    <InlineData("MZ58", "T9ZPN-1 J9Z T9ZP Áo thử CAI 7 700")>
+    <InlineData("MZ72", "Nguyên vật liệu trực tiếp 40 620 60 600")>
+    Public Sub Reports_PrintTheRowsTheyReport(code As String, shown As String)
+        Costs()
+        Exec("REPLACE INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, TransID) VALUES ('T9ZP7', '', '2026-07-05', 'GA'), ('T9ZP8', 'T9ZPN-1', '2026-07-20', 'II')")
+        Exec("REPLACE INTO GA_tblEntryDetail (RowID, MRowID, AccountID, Debit, JobID) VALUES ('T9ZP71', 'T9ZP7', '6211', 600, 'J9Z')")
+        Exec("REPLACE INTO IM_tblEntryItem (RowID, MRowID, ItemID, JobID, QtyUM1, CostAmt, IsInput) VALUES ('T9ZP81', 'T9ZP8', '" & Product & "', 'J9Z', 7, 700, 1)")
+        Dim screen = Session.Open(code)
+        CallByName(Session.Find(Of Object)(screen, "AP_PeriodDate1"), "PeriodID", CallType.Let, "2026/07")
+        Session.Press(screen, "btnPrint")
+        Dim preview = screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Last()
+        Dim texts As New List(Of String)
+        Dim walk As Action(Of Control) = Sub(c)
+                                             If TypeOf c Is DataGridView Then texts.AddRange(CType(c, DataGridView).Rows.Cast(Of DataGridViewRow).SelectMany(Function(r) r.Cells.Cast(Of DataGridViewCell).Select(Function(x) CStr(If(x.FormattedValue, "")))))
+                                             For Each child As Control In c.Controls
+                                                 walk(child)
+                                             Next
+                                         End Sub
+        walk(preview)
+        preview.Close()
+        screen.Close()
+        Exec("DELETE FROM GA_tblEntryDetail WHERE MRowID = 'T9ZP7'")
+        Exec("DELETE FROM IM_tblEntryItem WHERE MRowID = 'T9ZP8'")
+        Exec("DELETE FROM GA_tblEntry WHERE MRowID IN ('T9ZP7', 'T9ZP8')")
+        Assert.Contains(shown, String.Join(" ", texts).Replace(",", ""))
     End Sub
 End Class
