@@ -686,6 +686,46 @@ Public Class SMTests
         Assert.Equal({"8 4"}, list.Rows.Cast(Of DataRow).Select(Function(r) CDec(r("DynT7G21")).ToString("0.##") & " " & CDec(r("DynT7G22")).ToString("0.##")).ToArray())
     End Sub
 
+    ' A report's Print previews its template (ReportID the menu code) over the rows the report wrote: the note T7SI-1 of 4 (SM14, SM42,
+    ' SM59), the order T7SX-1 (SM72), closed (SM66), approved (SM68), and its master plan T7SM-1 (SM71).
+    <Theory>
+    <InlineData("SM14", "T7SI-1")>
+    <InlineData("SM42", "T7SI-1")>
+    <InlineData("SM59", Customer)>
+    <InlineData("SM66", "T7SX-1")>
+    <InlineData("SM68", "T7SX-1")>
+    <InlineData("SM71", "T7SM-1")>
+    <InlineData("SM72", "T7SX-1")>
+    Public Sub Report_PrintPreviewsTheReportsRows(code As String, expected As String)
+        If expected.StartsWith("T7SI") OrElse expected = Customer Then
+            Clear()
+            Stage("T7SP", Item, 4D, 100D)
+            SaveNote("T7SP", "")
+        Else
+            OrderInProduction()
+            Exec("DELETE FROM SM_tblMasterItem WHERE RowID = 'T7SMI'")
+            Exec("DELETE FROM SM_tblMaster WHERE MRowID = 'T7SM'")
+            Exec("INSERT INTO SM_tblMaster (MRowID, MasterID, MasterDate, BranchID) VALUES ('T7SM', 'T7SM-1', CURDATE(), '" & JS_BranchID & "')")
+            Exec("INSERT INTO SM_tblMasterItem (RowID, MRowID, SOMRowID, SODRowID, QtyUM1) VALUES ('T7SMI', 'T7SM', 'T7SX', 'T7SXL', 10)")
+            If code = "SM66" Then Exec("UPDATE SM_tblOrder SET iClosed = 1 WHERE MRowID = 'T7SX'")
+            If code = "SM68" Then Proc("AP_spApprovedLog_Save", "TransID", "SO", "MRowID", "T7SX", "BranchID", JS_BranchID, "iAppSave", 1, "TaskText", "T7 duyệt", "AssignTo", "", "CreatorID", JS_LoginID)
+        End If
+        Dim screen = Session.Open(code)
+        Dim period = screen.Controls.Find("AP_PeriodDate1", True).OfType(Of Welvotro.AP.AP_ucPeriodDate).SingleOrDefault()
+        If period IsNot Nothing Then period.Date1 = Today : period.Date2 = Today
+        Session.Press(screen, "btnPrint")
+        Dim preview = screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single()
+        Dim cells As New List(Of String)
+        Dim walk As Action(Of Control) = Sub(c)
+                                             If TypeOf c Is DataGridView Then cells.AddRange(CType(c, DataGridView).Rows.Cast(Of DataGridViewRow).SelectMany(Function(r) r.Cells.Cast(Of DataGridViewCell).Select(Function(x) CStr(If(x.FormattedValue, "")))))
+                                             For Each child As Control In c.Controls
+                                                 walk(child)
+                                             Next
+                                         End Sub
+        walk(Session.Find(Of Control)(preview, "prcFastReport"))
+        Assert.Contains(expected, cells)
+    End Sub
+
     ' The note's Weigh button links a truck ticket weighed in and out to the saved note, with the weight the user enters there.
     <Fact>
     Public Sub Delivery_WeighLinksTheTruckTicketToTheNote()

@@ -117,7 +117,7 @@ BEGIN
     CALL SM_spReport_Output(OutputName, 'SM_tmp66Closed', IsReturn);
 END //
 
--- Đơn hàng: one row an order with its totals; iApp 1 all, else the orders of that approval state.
+-- Đơn hàng: one row an order with its totals; iApp 1 all, 2 the approved orders (their iApp 3), 3 those not approved.
 CREATE PROCEDURE SM_rpt72Lists(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN ObjectID VARCHAR(250), IN StaffID VARCHAR(250),
     IN SOID VARCHAR(250), IN ItemID VARCHAR(250), IN iSO TINYINT, IN iApp TINYINT, IN iObject TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN,
     IN IsAdmin BOOLEAN, IN LoginID VARCHAR(50), IN MenuID VARCHAR(20), IN OutputName VARCHAR(100))
@@ -128,7 +128,7 @@ BEGIN
     SELECT l.MRowID, l.SOID, l.OrderDate, l.BranchID, l.ObjectID, MAX(l.ObjectName1) AS ObjectName1, l.StaffID, l.Memo1, l.ContractNo, l.iApp,
            l.iClosed, l.CreatorID, SUM(l.QtyUM1) AS QtyUM1, SUM(l.QtyDev) AS QtyDev, SUM(l.BaseAmtBefVat) AS BaseAmtBefVat,
            SUM(l.BaseAmtVat) AS BaseAmtVat, SUM(l.BaseAmtBefVat + l.BaseAmtVat) AS BaseAmtAftVat
-      FROM SM_tmpLine l WHERE IFNULL(iApp, 1) <= 1 OR l.iApp = iApp
+      FROM SM_tmpLine l WHERE IFNULL(iApp, 1) <= 1 OR (iApp = 2) = (l.iApp >= 3)
      GROUP BY l.MRowID, l.SOID, l.OrderDate, l.BranchID, l.ObjectID, l.StaffID, l.Memo1, l.ContractNo, l.iApp, l.iClosed, l.CreatorID
      ORDER BY l.OrderDate, l.SOID;
     CALL SM_spReport_Output(OutputName, 'SM_tmp72Lists', IsReturn);

@@ -306,3 +306,230 @@ INSERT INTO FR_tblFastReportSQL (MRowID, DataID, SQLQuery, IsPivot) VALUES
 ('FRSMSM101', 'DT1', 'SELECT * FROM [z@OutputName_SM_tmpMaster] ORDER BY DocID, DocDate', 1),
 ('FRSMSM201', 'DT1', 'SELECT * FROM [z@OutputName_SM_tmpMaster] ORDER BY DocID, DocDate', 1),
 ('FRSMSMP01', 'DT1', 'SELECT * FROM [z@OutputName_SM_tmpOrderMP] ORDER BY ObjectID, ItemID', 1);
+
+-- The reports' prints (ReportID = menu code) over the table each report's procedure writes, z<OutputName>_SM_tmp<Name> (SM_Report*.sql):
+-- SM14, SM42, SM59 the sales, SM66, SM68, SM72 the orders, SM71 the master plans; the columns are the report grid's main ones.
+INSERT INTO FR_tblFastReport (MRowID, ReportID, ReportName1, ReportName2, ReportTitle1, ReportTitle2, FolderName, FileName, FileSource, iRow) VALUES
+('FRSM1401', 'SM14', N'Bán hàng đa chiều', 'Multi-level sales', N'BÁN HÀNG ĐA CHIỀU', 'MULTI-LEVEL SALES', 'SM', 'SM_rpt14Pivot.frx', N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="SM_rpt14Pivot">
+  <Dictionary>
+    <TableDataSource Name="DT1" ReferenceName="Data.DT1" DataType="System.Int32" Enabled="true"/>
+  </Dictionary>
+  <ReportPage Name="Page1">
+    <ReportTitleBand Name="ReportTitle1" Width="718.2" Height="28.35">
+      <TextObject Name="txtTitle" Width="718.2" Height="28.35" Text="BÁN HÀNG ĐA CHIỀU" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/>
+    </ReportTitleBand>
+    <ColumnHeaderBand Name="ColumnHeader1" Top="32.35" Width="718.2" Height="18.9">
+      <TextObject Name="txtHead1" Left="0.0" Width="89.8" Height="18.9" Text="Nhóm 1" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead2" Left="89.8" Width="89.8" Height="18.9" Text="Nhóm 2" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead3" Left="179.6" Width="89.8" Height="18.9" Text="Chi tiết" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead4" Left="269.4" Width="89.8" Height="18.9" Text="Số lượng" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead5" Left="359.2" Width="89.8" Height="18.9" Text="Tiền hàng" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead6" Left="449.0" Width="89.8" Height="18.9" Text="Chiết khấu" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead7" Left="538.8" Width="89.8" Height="18.9" Text="Thuế GTGT" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead8" Left="628.6" Width="89.8" Height="18.9" Text="Thành tiền" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+    </ColumnHeaderBand>
+    <DataBand Name="Data1" Top="55.25" Width="718.2" Height="18.9" DataSource="DT1">
+      <TextObject Name="txtData1" Left="0.0" Width="89.8" Height="18.9" Text="[DT1.Group1ID]"/>
+      <TextObject Name="txtData2" Left="89.8" Width="89.8" Height="18.9" Text="[DT1.Group2ID]"/>
+      <TextObject Name="txtData3" Left="179.6" Width="89.8" Height="18.9" Text="[DT1.DetailID]"/>
+      <TextObject Name="txtData4" Left="269.4" Width="89.8" Height="18.9" Text="[DT1.QtyUM1]" HorzAlign="Right"/>
+      <TextObject Name="txtData5" Left="359.2" Width="89.8" Height="18.9" Text="[DT1.BaseAmt]" HorzAlign="Right"/>
+      <TextObject Name="txtData6" Left="449.0" Width="89.8" Height="18.9" Text="[DT1.BaseAmtDis]" HorzAlign="Right"/>
+      <TextObject Name="txtData7" Left="538.8" Width="89.8" Height="18.9" Text="[DT1.BaseAmtVat]" HorzAlign="Right"/>
+      <TextObject Name="txtData8" Left="628.6" Width="89.8" Height="18.9" Text="[DT1.BaseAmtAftVat]" HorzAlign="Right"/>
+    </DataBand>
+  </ReportPage>
+</Report>', 1),
+('FRSM4201', 'SM42', N'Bán hàng theo người giao hàng', 'Sales by deliverer', N'BÁN HÀNG THEO NGƯỜI GIAO HÀNG', 'SALES BY DELIVERER', 'SM', 'SM_rpt42Deliver.frx', N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="SM_rpt42Deliver">
+  <Dictionary>
+    <TableDataSource Name="DT1" ReferenceName="Data.DT1" DataType="System.Int32" Enabled="true"/>
+  </Dictionary>
+  <ReportPage Name="Page1">
+    <ReportTitleBand Name="ReportTitle1" Width="718.2" Height="28.35">
+      <TextObject Name="txtTitle" Width="718.2" Height="28.35" Text="BÁN HÀNG THEO NGƯỜI GIAO HÀNG" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/>
+    </ReportTitleBand>
+    <ColumnHeaderBand Name="ColumnHeader1" Top="32.35" Width="718.2" Height="18.9">
+      <TextObject Name="txtHead1" Left="0.0" Width="89.8" Height="18.9" Text="Người giao" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead2" Left="89.8" Width="89.8" Height="18.9" Text="Số CT" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead3" Left="179.6" Width="89.8" Height="18.9" Text="Ngày" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead4" Left="269.4" Width="89.8" Height="18.9" Text="Khách hàng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead5" Left="359.2" Width="89.8" Height="18.9" Text="Mặt hàng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead6" Left="449.0" Width="89.8" Height="18.9" Text="Đvt" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead7" Left="538.8" Width="89.8" Height="18.9" Text="Số lượng" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead8" Left="628.6" Width="89.8" Height="18.9" Text="Thành tiền" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+    </ColumnHeaderBand>
+    <DataBand Name="Data1" Top="55.25" Width="718.2" Height="18.9" DataSource="DT1">
+      <TextObject Name="txtData1" Left="0.0" Width="89.8" Height="18.9" Text="[DT1.DeliverID]"/>
+      <TextObject Name="txtData2" Left="89.8" Width="89.8" Height="18.9" Text="[DT1.DocumentID]"/>
+      <TextObject Name="txtData3" Left="179.6" Width="89.8" Height="18.9" Text="[DT1.DocumentDate]"/>
+      <TextObject Name="txtData4" Left="269.4" Width="89.8" Height="18.9" Text="[DT1.ObjectName1]"/>
+      <TextObject Name="txtData5" Left="359.2" Width="89.8" Height="18.9" Text="[DT1.ItemName1]"/>
+      <TextObject Name="txtData6" Left="449.0" Width="89.8" Height="18.9" Text="[DT1.UMID]"/>
+      <TextObject Name="txtData7" Left="538.8" Width="89.8" Height="18.9" Text="[DT1.QtyUM]" HorzAlign="Right"/>
+      <TextObject Name="txtData8" Left="628.6" Width="89.8" Height="18.9" Text="[DT1.BaseAmtAftVat]" HorzAlign="Right"/>
+    </DataBand>
+  </ReportPage>
+</Report>', 1),
+('FRSM5901', 'SM59', N'Phân tích bán hàng', 'Sales analysis', N'PHÂN TÍCH BÁN HÀNG', 'SALES ANALYSIS', 'SM', 'SM_rpt59Analysis.frx', N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="SM_rpt59Analysis">
+  <Dictionary>
+    <TableDataSource Name="DT1" ReferenceName="Data.DT1" DataType="System.Int32" Enabled="true"/>
+  </Dictionary>
+  <ReportPage Name="Page1">
+    <ReportTitleBand Name="ReportTitle1" Width="718.2" Height="28.35">
+      <TextObject Name="txtTitle" Width="718.2" Height="28.35" Text="PHÂN TÍCH BÁN HÀNG" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/>
+    </ReportTitleBand>
+    <ColumnHeaderBand Name="ColumnHeader1" Top="32.35" Width="718.2" Height="18.9">
+      <TextObject Name="txtHead1" Left="0.0" Width="89.8" Height="18.9" Text="Mã KH" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead2" Left="89.8" Width="89.8" Height="18.9" Text="Khách hàng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead3" Left="179.6" Width="89.8" Height="18.9" Text="Mã hàng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead4" Left="269.4" Width="89.8" Height="18.9" Text="Mặt hàng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead5" Left="359.2" Width="89.8" Height="18.9" Text="Số lượng" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead6" Left="449.0" Width="89.8" Height="18.9" Text="Doanh thu" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead7" Left="538.8" Width="89.8" Height="18.9" Text="Giá vốn" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead8" Left="628.6" Width="89.8" Height="18.9" Text="Lãi gộp" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+    </ColumnHeaderBand>
+    <DataBand Name="Data1" Top="55.25" Width="718.2" Height="18.9" DataSource="DT1">
+      <TextObject Name="txtData1" Left="0.0" Width="89.8" Height="18.9" Text="[DT1.ObjectID]"/>
+      <TextObject Name="txtData2" Left="89.8" Width="89.8" Height="18.9" Text="[DT1.ObjectName1]"/>
+      <TextObject Name="txtData3" Left="179.6" Width="89.8" Height="18.9" Text="[DT1.ItemID]"/>
+      <TextObject Name="txtData4" Left="269.4" Width="89.8" Height="18.9" Text="[DT1.ItemName1]"/>
+      <TextObject Name="txtData5" Left="359.2" Width="89.8" Height="18.9" Text="[DT1.QtyUM1]" HorzAlign="Right"/>
+      <TextObject Name="txtData6" Left="449.0" Width="89.8" Height="18.9" Text="[DT1.BaseAmtBefVat]" HorzAlign="Right"/>
+      <TextObject Name="txtData7" Left="538.8" Width="89.8" Height="18.9" Text="[DT1.CostAmt]" HorzAlign="Right"/>
+      <TextObject Name="txtData8" Left="628.6" Width="89.8" Height="18.9" Text="[DT1.ProfitAmt]" HorzAlign="Right"/>
+    </DataBand>
+  </ReportPage>
+</Report>', 1),
+('FRSM6601', 'SM66', N'Đơn hàng kết thúc', 'Closed orders', N'ĐƠN HÀNG KẾT THÚC', 'CLOSED ORDERS', 'SM', 'SM_rpt66Closed.frx', N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="SM_rpt66Closed">
+  <Dictionary>
+    <TableDataSource Name="DT1" ReferenceName="Data.DT1" DataType="System.Int32" Enabled="true"/>
+  </Dictionary>
+  <ReportPage Name="Page1">
+    <ReportTitleBand Name="ReportTitle1" Width="718.2" Height="28.35">
+      <TextObject Name="txtTitle" Width="718.2" Height="28.35" Text="ĐƠN HÀNG KẾT THÚC" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/>
+    </ReportTitleBand>
+    <ColumnHeaderBand Name="ColumnHeader1" Top="32.35" Width="718.2" Height="18.9">
+      <TextObject Name="txtHead1" Left="0.0" Width="89.8" Height="18.9" Text="Đơn hàng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead2" Left="89.8" Width="89.8" Height="18.9" Text="Ngày" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead3" Left="179.6" Width="89.8" Height="18.9" Text="Khách hàng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead4" Left="269.4" Width="89.8" Height="18.9" Text="Mặt hàng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead5" Left="359.2" Width="89.8" Height="18.9" Text="Đvt" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead6" Left="449.0" Width="89.8" Height="18.9" Text="Số lượng" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead7" Left="538.8" Width="89.8" Height="18.9" Text="Đã giao" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead8" Left="628.6" Width="89.8" Height="18.9" Text="Còn lại" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+    </ColumnHeaderBand>
+    <DataBand Name="Data1" Top="55.25" Width="718.2" Height="18.9" DataSource="DT1">
+      <TextObject Name="txtData1" Left="0.0" Width="89.8" Height="18.9" Text="[DT1.SOID]"/>
+      <TextObject Name="txtData2" Left="89.8" Width="89.8" Height="18.9" Text="[DT1.OrderDate]"/>
+      <TextObject Name="txtData3" Left="179.6" Width="89.8" Height="18.9" Text="[DT1.ObjectName1]"/>
+      <TextObject Name="txtData4" Left="269.4" Width="89.8" Height="18.9" Text="[DT1.ItemName1]"/>
+      <TextObject Name="txtData5" Left="359.2" Width="89.8" Height="18.9" Text="[DT1.UMID]"/>
+      <TextObject Name="txtData6" Left="449.0" Width="89.8" Height="18.9" Text="[DT1.QtyUM1]" HorzAlign="Right"/>
+      <TextObject Name="txtData7" Left="538.8" Width="89.8" Height="18.9" Text="[DT1.QtyDev]" HorzAlign="Right"/>
+      <TextObject Name="txtData8" Left="628.6" Width="89.8" Height="18.9" Text="[DT1.QtyLeft]" HorzAlign="Right"/>
+    </DataBand>
+  </ReportPage>
+</Report>', 1),
+('FRSM6801', 'SM68', N'Thay đổi đơn hàng', 'Order changes', N'THAY ĐỔI ĐƠN HÀNG', 'ORDER CHANGES', 'SM', 'SM_rpt68Logs.frx', N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="SM_rpt68Logs">
+  <Dictionary>
+    <TableDataSource Name="DT1" ReferenceName="Data.DT1" DataType="System.Int32" Enabled="true"/>
+  </Dictionary>
+  <ReportPage Name="Page1">
+    <ReportTitleBand Name="ReportTitle1" Width="718.2" Height="28.35">
+      <TextObject Name="txtTitle" Width="718.2" Height="28.35" Text="THAY ĐỔI ĐƠN HÀNG" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/>
+    </ReportTitleBand>
+    <ColumnHeaderBand Name="ColumnHeader1" Top="32.35" Width="718.2" Height="18.9">
+      <TextObject Name="txtHead1" Left="0.0" Width="102.6" Height="18.9" Text="Đơn hàng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead2" Left="102.6" Width="102.6" Height="18.9" Text="Ngày" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead3" Left="205.2" Width="102.6" Height="18.9" Text="Mã KH" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead4" Left="307.8" Width="102.6" Height="18.9" Text="Khách hàng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead5" Left="410.4" Width="102.6" Height="18.9" Text="Diễn giải" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead6" Left="513.0" Width="102.6" Height="18.9" Text="Số lần" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead7" Left="615.6" Width="102.6" Height="18.9" Text="Lần cuối" Font="Tahoma, 8pt, style=Bold"/>
+    </ColumnHeaderBand>
+    <DataBand Name="Data1" Top="55.25" Width="718.2" Height="18.9" DataSource="DT1">
+      <TextObject Name="txtData1" Left="0.0" Width="102.6" Height="18.9" Text="[DT1.OrderID]"/>
+      <TextObject Name="txtData2" Left="102.6" Width="102.6" Height="18.9" Text="[DT1.OrderDate]"/>
+      <TextObject Name="txtData3" Left="205.2" Width="102.6" Height="18.9" Text="[DT1.ObjectID]"/>
+      <TextObject Name="txtData4" Left="307.8" Width="102.6" Height="18.9" Text="[DT1.ObjectName1]"/>
+      <TextObject Name="txtData5" Left="410.4" Width="102.6" Height="18.9" Text="[DT1.Memo1]"/>
+      <TextObject Name="txtData6" Left="513.0" Width="102.6" Height="18.9" Text="[DT1.LogCount]" HorzAlign="Right"/>
+      <TextObject Name="txtData7" Left="615.6" Width="102.6" Height="18.9" Text="[DT1.LastDate]"/>
+    </DataBand>
+  </ReportPage>
+</Report>', 1),
+('FRSM7101', 'SM71', N'Tình trạng lập kế hoạch triển khai', 'Master plan progress', N'TÌNH TRẠNG LẬP KẾ HOẠCH TRIỂN KHAI', 'MASTER PLAN PROGRESS', 'SM', 'SM_rpt71Trial.frx', N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="SM_rpt71Trial">
+  <Dictionary>
+    <TableDataSource Name="DT1" ReferenceName="Data.DT1" DataType="System.Int32" Enabled="true"/>
+  </Dictionary>
+  <ReportPage Name="Page1">
+    <ReportTitleBand Name="ReportTitle1" Width="718.2" Height="28.35">
+      <TextObject Name="txtTitle" Width="718.2" Height="28.35" Text="TÌNH TRẠNG LẬP KẾ HOẠCH TRIỂN KHAI" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/>
+    </ReportTitleBand>
+    <ColumnHeaderBand Name="ColumnHeader1" Top="32.35" Width="718.2" Height="18.9">
+      <TextObject Name="txtHead1" Left="0.0" Width="89.8" Height="18.9" Text="Kế hoạch" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead2" Left="89.8" Width="89.8" Height="18.9" Text="Ngày" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead3" Left="179.6" Width="89.8" Height="18.9" Text="Đơn hàng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead4" Left="269.4" Width="89.8" Height="18.9" Text="Mã hàng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead5" Left="359.2" Width="89.8" Height="18.9" Text="Mặt hàng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead6" Left="449.0" Width="89.8" Height="18.9" Text="Số lượng" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead7" Left="538.8" Width="89.8" Height="18.9" Text="Đã lập" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead8" Left="628.6" Width="89.8" Height="18.9" Text="Còn lại" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+    </ColumnHeaderBand>
+    <DataBand Name="Data1" Top="55.25" Width="718.2" Height="18.9" DataSource="DT1">
+      <TextObject Name="txtData1" Left="0.0" Width="89.8" Height="18.9" Text="[DT1.SMID]"/>
+      <TextObject Name="txtData2" Left="89.8" Width="89.8" Height="18.9" Text="[DT1.MasterDate]"/>
+      <TextObject Name="txtData3" Left="179.6" Width="89.8" Height="18.9" Text="[DT1.SOID]"/>
+      <TextObject Name="txtData4" Left="269.4" Width="89.8" Height="18.9" Text="[DT1.ItemID]"/>
+      <TextObject Name="txtData5" Left="359.2" Width="89.8" Height="18.9" Text="[DT1.ItemName1]"/>
+      <TextObject Name="txtData6" Left="449.0" Width="89.8" Height="18.9" Text="[DT1.QtyUM1]" HorzAlign="Right"/>
+      <TextObject Name="txtData7" Left="538.8" Width="89.8" Height="18.9" Text="[DT1.QtyMM]" HorzAlign="Right"/>
+      <TextObject Name="txtData8" Left="628.6" Width="89.8" Height="18.9" Text="[DT1.QtyLeft]" HorzAlign="Right"/>
+    </DataBand>
+  </ReportPage>
+</Report>', 1),
+('FRSM7201', 'SM72', N'Danh sách đơn hàng', 'Sales orders', N'DANH SÁCH ĐƠN HÀNG', 'SALES ORDERS', 'SM', 'SM_rpt72Lists.frx', N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="SM_rpt72Lists">
+  <Dictionary>
+    <TableDataSource Name="DT1" ReferenceName="Data.DT1" DataType="System.Int32" Enabled="true"/>
+  </Dictionary>
+  <ReportPage Name="Page1">
+    <ReportTitleBand Name="ReportTitle1" Width="718.2" Height="28.35">
+      <TextObject Name="txtTitle" Width="718.2" Height="28.35" Text="DANH SÁCH ĐƠN HÀNG" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/>
+    </ReportTitleBand>
+    <ColumnHeaderBand Name="ColumnHeader1" Top="32.35" Width="718.2" Height="18.9">
+      <TextObject Name="txtHead1" Left="0.0" Width="89.8" Height="18.9" Text="Đơn hàng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead2" Left="89.8" Width="89.8" Height="18.9" Text="Ngày" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead3" Left="179.6" Width="89.8" Height="18.9" Text="Mã KH" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead4" Left="269.4" Width="89.8" Height="18.9" Text="Khách hàng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead5" Left="359.2" Width="89.8" Height="18.9" Text="Nhân viên" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead6" Left="449.0" Width="89.8" Height="18.9" Text="Số lượng" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead7" Left="538.8" Width="89.8" Height="18.9" Text="Đã giao" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead8" Left="628.6" Width="89.8" Height="18.9" Text="Thành tiền" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/>
+    </ColumnHeaderBand>
+    <DataBand Name="Data1" Top="55.25" Width="718.2" Height="18.9" DataSource="DT1">
+      <TextObject Name="txtData1" Left="0.0" Width="89.8" Height="18.9" Text="[DT1.SOID]"/>
+      <TextObject Name="txtData2" Left="89.8" Width="89.8" Height="18.9" Text="[DT1.OrderDate]"/>
+      <TextObject Name="txtData3" Left="179.6" Width="89.8" Height="18.9" Text="[DT1.ObjectID]"/>
+      <TextObject Name="txtData4" Left="269.4" Width="89.8" Height="18.9" Text="[DT1.ObjectName1]"/>
+      <TextObject Name="txtData5" Left="359.2" Width="89.8" Height="18.9" Text="[DT1.StaffID]"/>
+      <TextObject Name="txtData6" Left="449.0" Width="89.8" Height="18.9" Text="[DT1.QtyUM1]" HorzAlign="Right"/>
+      <TextObject Name="txtData7" Left="538.8" Width="89.8" Height="18.9" Text="[DT1.QtyDev]" HorzAlign="Right"/>
+      <TextObject Name="txtData8" Left="628.6" Width="89.8" Height="18.9" Text="[DT1.BaseAmtAftVat]" HorzAlign="Right"/>
+    </DataBand>
+  </ReportPage>
+</Report>', 1);
+INSERT INTO FR_tblFastReportSQL (MRowID, DataID, SQLQuery, IsPivot) VALUES
+('FRSM1401', 'DT1', 'SELECT * FROM [z@OutputName_SM_tmp14Pivot] ORDER BY Group1ID, Group2ID, DetailID', 1),
+('FRSM4201', 'DT1', 'SELECT * FROM [z@OutputName_SM_tmp42Deliver] ORDER BY DeliverID, DocumentDate, DocumentID', 1),
+('FRSM5901', 'DT1', 'SELECT * FROM [z@OutputName_SM_tmp59Analysis2] ORDER BY ObjectID, ItemID', 1),
+('FRSM6601', 'DT1', 'SELECT * FROM [z@OutputName_SM_tmp66Closed] ORDER BY OrderDate, SOID, RowID', 1),
+('FRSM6801', 'DT1', 'SELECT * FROM [z@OutputName_SM_tmp68Logs1] ORDER BY iRowID', 1),
+('FRSM7101', 'DT1', 'SELECT * FROM [z@OutputName_SM_tmp71Trial2] ORDER BY MasterDate, SMID', 1),
+('FRSM7201', 'DT1', 'SELECT * FROM [z@OutputName_SM_tmp72Lists] ORDER BY OrderDate, SOID', 1);
