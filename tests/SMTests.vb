@@ -726,6 +726,29 @@ Public Class SMTests
         Assert.Contains(expected, cells)
     End Sub
 
+    ' A report row's double-click on the order's number opens SO on that order alone (another order of the day, T7SO-2, left out).
+    <Theory>
+    <InlineData("SM61", "SOID")>
+    <InlineData("SM63", "OrderID")>
+    <InlineData("SM69", "colSOID")>
+    <InlineData("SM72", "colSOID")>
+    Public Sub Report_DoubleClickOpensTheOrder(code As String, column As String)
+        OrderSixDelivered()
+        Exec("DELETE FROM SM_tblOrder WHERE MRowID = 'T7SO2'")
+        Exec("INSERT INTO SM_tblOrder (MRowID, OrderID, ObjectID, BranchID) VALUES ('T7SO2', 'T7SO-2', '" & Customer & "', '" & JS_BranchID & "')")
+        Exec("UPDATE SM_tblOrder SET OrderDate = CURDATE() WHERE MRowID IN ('T7SO', 'T7SO2')")
+        Dim screen = Session.Open(code)
+        Dim period = screen.Controls.Find("AP_PeriodDate1", True).OfType(Of Welvotro.AP.AP_ucPeriodDate).SingleOrDefault()
+        If period IsNot Nothing Then period.Date1 = Today : period.Date2 = Today
+        Session.Find(Of Welvotro.AP.AP_ucPrintListed)(screen, "AP_SOListed1").Text = "T7SO-1"
+        Session.Press(screen, "btnGrid")
+        Dim rows = Session.Find(Of GridView)(screen, "dgbGrid")
+        GetType(GridView).GetMethod("OnRowCellClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(rows, {0, rows.Columns.Cast(Of DevExpress.XtraGrid.Columns.GridColumn).Single(Function(c) c.Name = column), MouseButtons.Left, 2, Point.Empty})
+        Application.DoEvents()
+        Dim order = screen.MdiParent.MdiChildren.OfType(Of Welvotro.SM.SM_frmOrder).Single()
+        Assert.Equal({"T7SO-1"}, Grid(order, "dgvList", "OrderID"))
+    End Sub
+
     ' The note's Weigh button links a truck ticket weighed in and out to the saved note, with the weight the user enters there.
     <Fact>
     Public Sub Delivery_WeighLinksTheTruckTicketToTheNote()

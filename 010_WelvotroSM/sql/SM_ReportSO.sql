@@ -51,7 +51,8 @@ BEGIN
     CALL SM_spReport_Output(OutputName, 'SM_tmp61Trial1,SM_tmp61Trial2', IsReturn);
 END //
 
--- Đơn hàng: phiếu giao hàng: each note or return line that carries an order line.
+-- Đơn hàng: phiếu giao hàng: each note or return line that carries an order line; the order's number (OrderID) or the note's (TransID,
+-- DocumentID) is what the row opens.
 CREATE PROCEDURE SM_rpt63Logs(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN SOID VARCHAR(250), IN CreatorID VARCHAR(250),
     IN ObjectID VARCHAR(250), IN ItemGrpID VARCHAR(250), IN ItemID VARCHAR(250), IN ColorID VARCHAR(250), IN SizeID VARCHAR(250), IN iSO TINYINT,
     IN iObject TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN IsAdmin BOOLEAN, IN LoginID VARCHAR(50), IN MenuID VARCHAR(20), IN OutputName VARCHAR(100))
@@ -59,8 +60,8 @@ BEGIN
     CALL SM_spReport_Orders(SessionID, Date1, Date2, SOID, CreatorID, ObjectID, '', '', ItemGrpID, ItemID, ColorID, SizeID, iSO, iObject, IsBranch);
     DROP TEMPORARY TABLE IF EXISTS SM_tmpOut;
     CREATE TEMPORARY TABLE SM_tmpOut AS
-    SELECT l.SOID, l.OrderDate, l.ObjectID, l.ObjectName1, l.ItemID, l.ItemName1, l.QtyUM1 AS QtySO, e.TransID, e.MRowID AS SIMRowID,
-           e.DocumentID AS SIID, e.DocumentDate AS SIDate, IF(e.TransID = 'ST', -1, 1) * i.QtyUM1 AS QtyUM1,
+    SELECT l.SOID AS OrderID, l.OrderDate, l.ObjectID, l.ObjectName1, l.ItemID, l.ItemName1, l.QtyUM1 AS QtySO, e.TransID, e.MRowID AS SIMRowID,
+           e.DocumentID, e.DocumentDate, IF(e.TransID = 'ST', -1, 1) * i.QtyUM1 AS QtyUM1,
            IF(e.TransID = 'ST', -1, 1) * i.BaseAmtBefVat AS BaseAmtBefVat
       FROM SM_tmpLine l JOIN SM_tblDeliverySub b ON b.SODRowID = l.RowID JOIN SM_tblDeliveryItem i ON i.RowID = b.RowID
       JOIN GA_tblEntry e ON e.MRowID = i.MRowID
@@ -117,7 +118,8 @@ BEGIN
     CALL SM_spReport_Output(OutputName, 'SM_tmp66Closed', IsReturn);
 END //
 
--- Đơn hàng: one row an order with its totals; iApp 1 all, 2 the approved orders (their iApp 3), 3 those not approved.
+-- Đơn hàng: one row an order with its totals (OrderID the number the row opens, iColor 9 a closed one); iApp 1 all, 2 the approved
+-- orders (their iApp 3), 3 those not approved.
 CREATE PROCEDURE SM_rpt72Lists(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN ObjectID VARCHAR(250), IN StaffID VARCHAR(250),
     IN SOID VARCHAR(250), IN ItemID VARCHAR(250), IN iSO TINYINT, IN iApp TINYINT, IN iObject TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN,
     IN IsAdmin BOOLEAN, IN LoginID VARCHAR(50), IN MenuID VARCHAR(20), IN OutputName VARCHAR(100))
@@ -125,8 +127,8 @@ BEGIN
     CALL SM_spReport_Orders(SessionID, Date1, Date2, SOID, '', ObjectID, StaffID, '', '', ItemID, '', '', IF(iSO = 4, 3, iSO), iObject, IsBranch);
     DROP TEMPORARY TABLE IF EXISTS SM_tmpOut;
     CREATE TEMPORARY TABLE SM_tmpOut AS
-    SELECT l.MRowID, l.SOID, l.OrderDate, l.BranchID, l.ObjectID, MAX(l.ObjectName1) AS ObjectName1, l.StaffID, l.Memo1, l.ContractNo, l.iApp,
-           l.iClosed, l.CreatorID, SUM(l.QtyUM1) AS QtyUM1, SUM(l.QtyDev) AS QtyDev, SUM(l.BaseAmtBefVat) AS BaseAmtBefVat,
+    SELECT l.MRowID, l.SOID, l.SOID AS OrderID, l.OrderDate, l.BranchID, l.ObjectID, MAX(l.ObjectName1) AS ObjectName1, l.StaffID, l.Memo1,
+           l.ContractNo, l.iApp, l.iClosed, IF(l.iClosed <> 0, 9, 0) AS iColor, l.CreatorID, SUM(l.QtyUM1) AS QtyUM1, SUM(l.QtyDev) AS QtyDev, SUM(l.BaseAmtBefVat) AS BaseAmtBefVat,
            SUM(l.BaseAmtVat) AS BaseAmtVat, SUM(l.BaseAmtBefVat + l.BaseAmtVat) AS BaseAmtAftVat
       FROM SM_tmpLine l WHERE IFNULL(iApp, 1) <= 1 OR (iApp = 2) = (l.iApp >= 3)
      GROUP BY l.MRowID, l.SOID, l.OrderDate, l.BranchID, l.ObjectID, l.StaffID, l.Memo1, l.ContractNo, l.iApp, l.iClosed, l.CreatorID

@@ -57,6 +57,12 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('SOC', 'PerCom', 'PerCom', N'% Hoa hồng', 60, 2, 2, 'N2', 5, 0, 1, 1),
 ('SOC', 'BaseAmt', 'BaseAmt', N'Doanh số', 110, 2, 0, 'B', 6, 1, 0, 1),
 ('SOC', 'ComAmt', 'ComAmt', N'Hoa hồng', 110, 2, 2, 'B', 7, 1, 1, 1);
+-- SO's find bar: the fields of SM_spOrder_Find's list that the screen's default find (iClosed, OrderDate or PeriodID by the
+-- voucher's iLoad) and a report's drill-down (OrderID) fill.
+INSERT INTO AP_tblFindBar (FindID, DataFind, DataField, DataType, DataCaption1, DataCaption2, DataFunc, iRow) VALUES
+('SO', 'OrderID', 'OrderID', 4, N'Số đơn hàng', 'Number', 'Like', 1), ('SO', 'ObjectID', 'ObjectID', 4, N'Khách hàng', 'Customer', 'Like', 2),
+('SO', 'OrderDate', 'OrderDate', 3, N'Ngày', 'Date', '=', 3), ('SO', 'PeriodID', 'PeriodID', 4, N'Kỳ', 'Period', 'Like', 4),
+('SO', 'iClosed', 'iClosed', 1, N'Đã đóng', 'Closed', '=', 5);
 
 -- The delivery note (SM_frmDelivery, GridID SI) and the sales return (SM_frmReturn, ST) the same: their lines XI, the lines'
 -- accounts XA (both bound to SM_spDeliveryItem_Load's columns) and their commissions XC.
@@ -238,3 +244,20 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('SM61', 'BaseAmtBefVatSO', 'BaseAmtBefVatSO', N'Tiền đặt', 110, 2, 0, 'B', 13, 1, 0, 1, 0),
 ('SM61', 'BaseAmtBefVatSI', 'BaseAmtBefVatSI', N'Tiền đã giao', 110, 2, 0, 'B', 14, 1, 0, 1, 0),
 ('SM61', 'BaseAmtBefVatRM', 'BaseAmtBefVatRM', N'Tiền còn lại', 110, 2, 0, 'B', 15, 1, 0, 1, 0);
+
+-- SM63's grid (SM_rpt63Logs, GridID SM63): the notes and returns of each order line; a double-click on the order's number (column
+-- OrderID) opens the order, elsewhere the note.
+INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly, IsCount, IsFilterRow, IsGroupPanel, IsShowFooter) VALUES
+('SM63', N'Đơn hàng: phiếu giao hàng', 1, 0, 1, 0, 1);
+INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex, IsSum, IsAllowEdit, IsVisible) VALUES
+('SM63', 'OrderID', 'OrderID', N'Số đơn hàng', 100, 4, 0, '', 0, 0, 0, 1),
+('SM63', 'OrderDate', 'OrderDate', N'Ngày đơn', 80, 3, 0, '', 1, 0, 0, 1),
+('SM63', 'ObjectID', 'ObjectID', N'Khách hàng', 80, 4, 0, '', 2, 0, 0, 1),
+('SM63', 'ObjectName1', 'ObjectName1', N'Tên khách hàng', 160, 4, 0, '', 3, 0, 0, 1),
+('SM63', 'ItemID', 'ItemID', N'Mã hàng', 100, 4, 0, '', 4, 0, 0, 1),
+('SM63', 'ItemName1', 'ItemName1', N'Tên hàng', 160, 4, 0, '', 5, 0, 0, 1),
+('SM63', 'QtySO', 'QtySO', N'SL đặt', 90, 2, 0, 'Q', 6, 0, 0, 1),
+('SM63', 'DocumentID', 'DocumentID', N'Số phiếu', 100, 4, 0, '', 7, 0, 0, 1),
+('SM63', 'DocumentDate', 'DocumentDate', N'Ngày phiếu', 80, 3, 0, '', 8, 0, 0, 1),
+('SM63', 'QtyUM1', 'QtyUM1', N'SL giao', 90, 2, 0, 'Q', 9, 1, 0, 1),
+('SM63', 'BaseAmtBefVat', 'BaseAmtBefVat', N'Tiền hàng', 110, 2, 0, 'B', 10, 1, 0, 1);
