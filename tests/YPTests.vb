@@ -398,16 +398,29 @@ Public Class YPTests
         Assert.True(plan.ListCopy())
         Assert.Equal(Today.AddHours(18), CDate(Value("SELECT Time1 FROM YP_tblDailySche WHERE MRowID = 'YPTCB' AND QtyUM1 = 40")))
     End Sub
-    ' YPVR: the delivery orders list the requisition's line due today; its trip number is saved on the requisition and shown again.
-    <Fact>
-    Public Sub DeliveryRequire_SavesTheTripOfTheRequisition()
-        Orders()
+    ''' <summary>Requisition YPRQ1 (IM_tblRequire) of 50 YPITEM, due today.</summary>
+    Private Shared Sub Requisition()
         Exec("DELETE FROM IM_tblRequireItem WHERE MRowID = 'YPTRQ'")
         Exec("DELETE FROM IM_tblRequire WHERE MRowID = 'YPTRQ'")
         Exec("DELETE FROM GA_tblEntry WHERE MRowID = 'YPTRQ'")
         Exec("INSERT INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, TransID) VALUES ('YPTRQ', 'YPRQ1', CURDATE(), 'IS')")
         Exec("INSERT INTO IM_tblRequire (MRowID, TransIV, DevDate) VALUES ('YPTRQ', 'SI', CURDATE())")
         Exec("INSERT INTO IM_tblRequireItem (RowID, MRowID, ItemID, QtyUM1) VALUES ('YPTRQI', 'YPTRQ', 'YPITEM', 50)")
+    End Sub
+
+    ''' <summary>Container YPCONT: packages YPTI1 and YPTI2 weighed once, pallet YPTP1 with package YPTI3 on it.</summary>
+    Private Shared Sub Container()
+        Exec("DELETE FROM SS_tblIdentityList WHERE ContNo = 'YPCONT'")
+        Exec("INSERT IGNORE INTO SS_tblContList (ContNo, ContType) VALUES ('YPCONT', '40HC')")
+        Exec("INSERT INTO SS_tblIdentityList (IdentityID, ContNo, PackNo, ParentID, ItemID, KgNet) VALUES ('YPTI2', 'YPCONT', 2, '', 'YPITEM', 12), " &
+             "('YPTI1', 'YPCONT', 1, '', 'YPITEM', 10), ('YPTP1', 'YPCONT', 3, '', 'YPITEM', 30), ('YPTI3', 'YPCONT', 1, 'YPTP1', 'YPITEM', 15)")
+    End Sub
+
+    ' YPVR: the delivery orders list the requisition's line due today; its trip number is saved on the requisition and shown again.
+    <Fact>
+    Public Sub DeliveryRequire_SavesTheTripOfTheRequisition()
+        Orders()
+        Requisition()
         Dim screen = Session.Open("YPVR")
         Session.Press(Session.Find(Of Control)(screen, "JS_PrintBar1"), "btnPrint")
         Session.Press(screen, "btnEdit")
@@ -425,10 +438,7 @@ Public Class YPTests
     ' (weighed again: YPP72) are left out.
     <Fact>
     Public Sub Packing_ListsTheContainersPackagesWeighedOnce()
-        Exec("DELETE FROM SS_tblIdentityList WHERE ContNo = 'YPCONT'")
-        Exec("INSERT IGNORE INTO SS_tblContList (ContNo, ContType) VALUES ('YPCONT', '40HC')")
-        Exec("INSERT INTO SS_tblIdentityList (IdentityID, ContNo, PackNo, ParentID, ItemID, KgNet) VALUES ('YPTI2', 'YPCONT', 2, '', 'YPITEM', 12), " &
-             "('YPTI1', 'YPCONT', 1, '', 'YPITEM', 10), ('YPTP1', 'YPCONT', 3, '', 'YPITEM', 30), ('YPTI3', 'YPCONT', 1, 'YPTP1', 'YPITEM', 15)")
+        Container()
         Dim screen = Session.Open("YPP71")
         Session.Find(Of Welvotro.AP.AP_ucPrintListed)(screen, "AP_ucCont1").Text = "YPCONT"
         Session.Press(Session.Find(Of Control)(screen, "JS_PrintBar1"), "btnGrid")
@@ -453,5 +463,75 @@ Public Class YPTests
         Assert.NotNull(grid.Columns("DynYPST3"))
         Dim row = Enumerable.Range(0, grid.RowCount).Select(Function(i) grid.GetDataRow(i)).Single(Function(r) CStr(r("SOdRowID")) = "YPTSOD")
         Assert.Equal({400D, 150D, 250D}, {1, 2, 3}.Select(Function(n) CDec(row("DynYPST" & n))))
+    End Sub
+
+    ''' <summary>Today's night shift of department YPD2 on every line: a daily report with machine YPMAC1's line of YPITEM, a schedule line
+    ''' of order YPMO1, worker YPE1's wage share, and the line's wage price of YPMAC1 from yesterday.</summary>
+    Private Shared Sub Lines()
+        Orders()
+        Exec("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, IsDepartment) VALUES ('YPD2', 'Xưởng thử 2', 1)")
+        Exec("DELETE FROM YP_tblWageCalc WHERE DRowID LIKE 'YPTP%'")
+        For Each t In {"YPY", "YPW", "YPC", "YPF", "YPM", "YPS", "YPE", "YPP", "YPR"}
+            Exec("INSERT IGNORE INTO YP_tblDailyList (MRowID, TransID, DepartID, MacCateID, WorkDate, ShiftCode) VALUES ('YPTP" & t & "', '" & t & "', 'YPD2', 'YPCAT', CURDATE(), '2D')")
+            Exec("INSERT IGNORE INTO YP_tblDailyWork (RowID, MRowID, ShiftSub, MachineID, ViewI3ID, QtyUM1IV, SalaQty1) VALUES ('YPTP" & t & "W', 'YPTP" & t & "', '2D1', 'YPMAC1', 'YPITEM', 90, 100)")
+            Exec("INSERT IGNORE INTO YP_tblDailySche (RowID, MRowID, MachineID, MOfRowID, Time1, Time2, QtyUM1) VALUES ('YPTP" & t & "S', 'YPTP" & t & "', 'YPMAC1', 'YPTMOF1', NOW(), NOW(), 300)")
+            Exec("INSERT INTO YP_tblWageCalc (TransID, Date1, Date2, WorkDate, ShiftSub, DRowID, MachineID, EmpRowID, SalaQty, SalaAmt) VALUES ('" & t & "', CURDATE(), CURDATE(), CURDATE(), '2D1', 'YPTP" & t & "W', 'YPMAC1', 'YPER1', 100, 150)")
+            Exec("INSERT IGNORE INTO YP_tblWagePrice (MRowID, TransID, ApplyDate) VALUES ('YPTP" & t & "P', '" & t & "', DATE_SUB(CURDATE(), INTERVAL 1 DAY))")
+            Exec("INSERT IGNORE INTO YP_tblWagePriceItem (RowID, MRowID, MachineID, PriceStd) VALUES ('YPTP" & t & "P1', 'YPTP" & t & "P', 'YPMAC1', 2)")
+        Next
+        Requisition()
+        Exec("UPDATE IM_tblRequire SET DevShipNo = '1' WHERE MRowID = 'YPTRQ'")
+        Container()
+    End Sub
+
+    ''' <summary>The lines that the print preview (FR_frmMaster) shows, as one text.</summary>
+    Private Shared Function Printed(preview As Form) As String
+        Dim texts As New List(Of String)
+        Dim walk As Action(Of Control) = Sub(c)
+                                             If TypeOf c Is DataGridView Then texts.AddRange(CType(c, DataGridView).Rows.Cast(Of DataGridViewRow).SelectMany(Function(r) r.Cells.Cast(Of DataGridViewCell).Select(Function(x) CStr(If(x.FormattedValue, "")))))
+                                             If TypeOf c Is Label Then texts.Add(c.Text)
+                                             For Each child As Control In c.Controls
+                                                 walk(child)
+                                             Next
+                                         End Sub
+        walk(preview)
+        Return String.Join(" ", texts)
+    End Function
+
+    ' Each report's print, opened from the menu, previews its template (FR<code>01) over the rows its procedure wrote: a known value
+    ' of the data put in (the machine, the worker, the production order, the container's package or pallet, the requisition).
+    <Fact>
+    Public Sub Reports_PrintPreviewsTheRows()
+        Lines()
+        Dim main = Session.Open("YPZ82").MdiParent
+        Dim failed As New List(Of String)
+        Using Session.Answer(DialogResult.OK)
+            For Each pair In {"YPY32 YPY38 YPY35 YPW31 YPW32 YPW35 YPC32 YPC38 YPC35 YPF32 YPF38 YPF35 YPM31 YPM38 YPM35 YPS35 YPE33 YPE35 YPE38 YPP31 YPP35 YPR38 YPR35 YPZ82=YPMAC1",
+                              "YPY33 YPW36 YPW44 YPC33 YPF33 YPM33 YPS36 YPE36 YPE39 YPP36 YPR33 YPZ83=YPE1",
+                              "YPW61 YPW62 YPW63 YPC61 YPC62 YPF61 YPF62 YPM61 YPM62 YPS61 YPS62 YPZ91=YPMO1", "YPP71=YPTI1", "YPP72=YPTP1", "YPP73=YPCONT", "YPV41=YPRQ1"}
+                For Each code In pair.Split("="c)(0).Split(" "c)
+                    JS_dtAllow = Nothing
+                    Welvotro.AP.AP_Menu.MenuMdi(New JS_MenuAllow With {.MenuID = code})
+                    Application.DoEvents()
+                    Dim screen = main.ActiveMdiChild
+                    Select Case code.Substring(3)
+                        Case "62", "63"
+                            Session.Enter(screen, "slkDepartID", "YPD2")
+                            Session.Enter(screen, "slkMacCateID", "YPCAT")
+                            Session.Enter(screen, "optShift", "2D")
+                        Case "71", "72", "73"
+                            Session.Find(Of Welvotro.AP.AP_ucPrintListed)(screen, "AP_ucCont1").Text = "YPCONT"
+                            Session.Enter(Session.Find(Of Control)(screen, "AP_ucReportList1"), "cmbReportID", "FR" & code & "01")
+                    End Select
+                    Session.Press(Session.Find(Of Control)(screen, "JS_PrintBar1"), "btnPrint")
+                    Dim preview = TryCast(main.ActiveMdiChild, Welvotro.FR.FR_frmMaster)
+                    Dim shown = If(preview Is Nothing, "", Session.Find(Of Control)(preview, "lblMRowID").Text & " " & Printed(preview))
+                    If Not shown.StartsWith("FR" & code & "01 ") OrElse Not shown.Contains(pair.Split("="c)(1)) Then failed.Add(code)
+                    preview?.Close()
+                    screen.Close()
+                Next
+            Next
+        End Using
+        Assert.Empty(failed)
     End Sub
 End Class

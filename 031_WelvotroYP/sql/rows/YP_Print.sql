@@ -1,0 +1,112 @@
+-- Start-up rows: the reports' prints (FR_tblFastReport, ReportID = menu code, MRowID 'FR<code>01'), each a plain template over the
+-- table that its procedure writes, z<OutputName>_YP_tmp<name>: a title, the column headers and one data band. Written through a
+-- helper that is dropped again: Cols lists 'Field:Caption' or 'Field:Caption:R' (right-aligned), comma-separated.
+DELIMITER //
+CREATE PROCEDURE YP_spRowsPrint(IN ReportID VARCHAR(20), IN Title VARCHAR(250), IN SQLQuery TEXT, IN Cols TEXT)
+BEGIN
+    DECLARE i INT DEFAULT 1;
+    DECLARE n INT DEFAULT 1 + LENGTH(Cols) - LENGTH(REPLACE(Cols, ',', ''));
+    DECLARE w DECIMAL(6, 1) DEFAULT ROUND(718.2 / n, 1);
+    DECLARE tok, fld, cap, al, heads, datas TEXT DEFAULT '';
+    WHILE i <= n DO
+        SET tok = TRIM(SUBSTRING_INDEX(SUBSTRING_INDEX(Cols, ',', i), ',', -1));
+        SET fld = SUBSTRING_INDEX(tok, ':', 1);
+        SET cap = SUBSTRING_INDEX(SUBSTRING_INDEX(tok, ':', 2), ':', -1);
+        SET al = IF(LENGTH(tok) - LENGTH(REPLACE(tok, ':', '')) = 2, ' HorzAlign="Right"', '');
+        SET heads = CONCAT(heads, '<TextObject Name="h', i, '" Left="', (i - 1) * w, '" Width="', w, '" Height="18.9" Text="', cap, '"', al,
+                           ' Font="Tahoma, 8pt, style=Bold"/>');
+        SET datas = CONCAT(datas, '<TextObject Name="d', i, '" Left="', (i - 1) * w, '" Width="', w, '" Height="18.9" Text="[DT1.', fld, ']"', al, '/>');
+        SET i = i + 1;
+    END WHILE;
+    INSERT INTO FR_tblFastReport (MRowID, ReportID, ReportName1, ReportName2, ReportTitle1, ReportTitle2, FolderName, FileName, FileSource, iRow)
+    VALUES (CONCAT('FR', ReportID, '01'), ReportID, Title, ReportID, UPPER(Title), ReportID, 'YP', CONCAT(ReportID, '.frx'), CONCAT(
+        '<?xml version="1.0" encoding="utf-8"?>\n<Report ReportInfo.Name="', ReportID, '">\n',
+        '  <Dictionary><TableDataSource Name="DT1" ReferenceName="Data.DT1" Enabled="true"/></Dictionary>\n  <ReportPage Name="Page1">\n',
+        '    <ReportTitleBand Name="Title1" Width="718.2" Height="28.35"><TextObject Name="t1" Width="718.2" Height="28.35" Text="', UPPER(Title),
+        '" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/></ReportTitleBand>\n',
+        '    <ColumnHeaderBand Name="Head1" Top="32.35" Width="718.2" Height="18.9">', heads, '</ColumnHeaderBand>\n',
+        '    <DataBand Name="Data1" Top="55.25" Width="718.2" Height="18.9" DataSource="DT1">', datas, '</DataBand>\n  </ReportPage>\n</Report>'), 1);
+    INSERT INTO FR_tblFastReportSQL (MRowID, DataID, SQLQuery, IsPivot) VALUES (CONCAT('FR', ReportID, '01'), 'DT1', SQLQuery, 1);
+END //
+DELIMITER ;
+
+-- The production reports' machine lines (YP_spRptWork): the period's (32), the day's (31), the identity list (YPE33), the comparison
+-- (YPE38), the products' wage check (38) and the quantity check (YPZ82).
+SET @Work = 'WorkDate:Ngày,ShiftSub:Ca,MachineID:Máy,MachineName1:Tên máy,ItemID:Mã hàng,ItemName1:Tên hàng,UMID1:ĐVT,QtyUM1IV:SL nhập kho:R,AdjQty1:Điều chỉnh:R,SalaQty1:SL tính lương:R,HourRun:Giờ chạy:R';
+CALL YP_spRowsPrint('YPY32', N'Báo cáo sản xuất: Sợi', 'SELECT * FROM [z@OutputName_YP_tmp32Yarn1] ORDER BY WorkDate, MachineID, ShiftSub, ItemID', @Work);
+CALL YP_spRowsPrint('YPW31', N'Lịch sản xuất: Máy dệt', 'SELECT * FROM [z@OutputName_YP_tmp31Weave1] ORDER BY MachineID, ShiftSub, ItemID', @Work);
+CALL YP_spRowsPrint('YPW32', N'Báo cáo sản xuất: Dệt', 'SELECT * FROM [z@OutputName_YP_tmp32Weave1] ORDER BY WorkDate, MachineID, ShiftSub, ItemID', @Work);
+CALL YP_spRowsPrint('YPC32', N'Báo cáo sản xuất: Tráng ghép', 'SELECT * FROM [z@OutputName_YP_tmp32Coated1] ORDER BY WorkDate, MachineID, ShiftSub, ItemID', @Work);
+CALL YP_spRowsPrint('YPF32', N'Báo cáo sản xuất: In flexo', 'SELECT * FROM [z@OutputName_YP_tmp32Flexo1] ORDER BY WorkDate, MachineID, ShiftSub, ItemID', @Work);
+CALL YP_spRowsPrint('YPM31', N'Lịch sản xuất: In màng', 'SELECT * FROM [z@OutputName_YP_tmp31Mbrane] ORDER BY MachineID, ShiftSub, ItemID', @Work);
+CALL YP_spRowsPrint('YPP31', N'Lịch chạy sản xuất: Đóng gói', 'SELECT * FROM [z@OutputName_YP_tmp31Package] ORDER BY MachineID, ShiftSub, ItemID', @Work);
+CALL YP_spRowsPrint('YPE33', N'Bảng kê mã định danh', 'SELECT * FROM [z@OutputName_YP_tmp33Ended1] ORDER BY WorkDate, MachineID, ShiftSub, ItemID', @Work);
+CALL YP_spRowsPrint('YPE38', N'Đối chiếu báo cáo sản xuất', 'SELECT * FROM [z@OutputName_YP_tmp38Ended1] ORDER BY WorkDate, MachineID, ShiftSub, ItemID', @Work);
+CALL YP_spRowsPrint('YPY38', N'Kiểm tra công sản phẩm', 'SELECT * FROM [z@OutputName_YP_tmp38Group] ORDER BY WorkDate, MachineID, ShiftSub, ItemID', @Work);
+CALL YP_spRowsPrint('YPC38', N'Kiểm tra công sản phẩm', 'SELECT * FROM [z@OutputName_YP_tmp38Group] ORDER BY WorkDate, MachineID, ShiftSub, ItemID', @Work);
+CALL YP_spRowsPrint('YPF38', N'Kiểm tra công sản phẩm', 'SELECT * FROM [z@OutputName_YP_tmp38Group] ORDER BY WorkDate, MachineID, ShiftSub, ItemID', @Work);
+CALL YP_spRowsPrint('YPM38', N'Kiểm tra công sản phẩm', 'SELECT * FROM [z@OutputName_YP_tmp38Group] ORDER BY WorkDate, MachineID, ShiftSub, ItemID', @Work);
+CALL YP_spRowsPrint('YPR38', N'Kiểm tra công sản phẩm', 'SELECT * FROM [z@OutputName_YP_tmp38Group] ORDER BY WorkDate, MachineID, ShiftSub, ItemID', @Work);
+CALL YP_spRowsPrint('YPZ82', N'Kiểm tra sản lượng', 'SELECT * FROM [z@OutputName_YP_tmp82General1] ORDER BY WorkDate, MachineID, ShiftSub, ItemID', @Work);
+
+-- The wage by worker (33) and by worker and day (YPE39).
+SET @Sum = 'DepartID:Bộ phận,DepartName:Tên bộ phận,EmpID:Mã NV,EmpName:Họ tên,SalaQty:SL tính lương:R,SalaHour:Giờ công:R,SalaAmt:Tiền lương:R';
+CALL YP_spRowsPrint('YPY33', N'Kiểm công tính lương', 'SELECT * FROM [z@OutputName_YP_tmp33Group] ORDER BY DepartID, EmpID', @Sum);
+CALL YP_spRowsPrint('YPC33', N'Kiểm công tính lương', 'SELECT * FROM [z@OutputName_YP_tmp33Group] ORDER BY DepartID, EmpID', @Sum);
+CALL YP_spRowsPrint('YPF33', N'Kiểm công tính lương', 'SELECT * FROM [z@OutputName_YP_tmp33Group] ORDER BY DepartID, EmpID', @Sum);
+CALL YP_spRowsPrint('YPM33', N'Kiểm công tính lương', 'SELECT * FROM [z@OutputName_YP_tmp33Group] ORDER BY DepartID, EmpID', @Sum);
+CALL YP_spRowsPrint('YPR33', N'Kiểm công tính lương', 'SELECT * FROM [z@OutputName_YP_tmp33Group] ORDER BY DepartID, EmpID', @Sum);
+CALL YP_spRowsPrint('YPE39', N'Báo cáo tổng lương: Hoàn tất', 'SELECT * FROM [z@OutputName_YP_tmp39Weave] ORDER BY DepartID, EmpID, WorkDate', CONCAT('WorkDate:Ngày,', @Sum));
+
+-- The wage by worker, day and machine line (36, YPW44, YPZ83).
+SET @Wage = 'WorkDate:Ngày,ShiftSub:Ca,MachineID:Máy,ItemID:Mã hàng,ItemName1:Tên hàng,EmpID:Mã NV,EmpName:Họ tên,SalaQty:SL tính lương:R,Price:Đơn giá:R,SalaHour:Giờ công:R,SalaAmt:Tiền lương:R';
+CALL YP_spRowsPrint('YPW36', N'Báo cáo chi tiết lương SX (Dệt)', 'SELECT * FROM [z@OutputName_YP_tmp36Weave] ORDER BY WorkDate, EmpID, MachineID', @Wage);
+CALL YP_spRowsPrint('YPW44', N'Báo cáo tổng hợp lương SX (Dệt)', 'SELECT * FROM [z@OutputName_YP_tmp44Weave] ORDER BY WorkDate, EmpID, MachineID', @Wage);
+CALL YP_spRowsPrint('YPS36', N'Báo cáo lương sản xuất: Hàng cắt, lộn và PE', 'SELECT * FROM [z@OutputName_YP_tmp36Split1] ORDER BY WorkDate, EmpID, MachineID', @Wage);
+CALL YP_spRowsPrint('YPE36', N'Báo cáo lương sản xuất: Hoàn tất', 'SELECT * FROM [z@OutputName_YP_tmp36Ended1] ORDER BY WorkDate, EmpID, MachineID', @Wage);
+CALL YP_spRowsPrint('YPP36', N'Báo cáo lương sản xuất: Đóng gói', 'SELECT * FROM [z@OutputName_YP_tmp36Package1] ORDER BY WorkDate, EmpID, MachineID', @Wage);
+CALL YP_spRowsPrint('YPZ83', N'Báo cáo lương tổng hợp', 'SELECT * FROM [z@OutputName_YP_tmp83General] ORDER BY WorkDate, EmpID, MachineID', @Wage);
+
+-- The wage prices in force (35).
+SET @Price = 'ApplyDate:Ngày áp dụng,ModelID:Kiểu máy,MachineID:Máy,MachineName1:Tên máy,KindID:Loại,ItemID:Mã hàng,StepID:Công đoạn,UMID:ĐVT,PriceStd:Đơn giá chuẩn:R,PriceRate:Hệ số:R,PriceOver:Đơn giá vượt:R';
+CALL YP_spRowsPrint('YPY35', N'Bảng kê đơn giá tính lương', 'SELECT * FROM [z@OutputName_YP_tmp35Price] ORDER BY ModelID, MachineID, ItemID', @Price);
+CALL YP_spRowsPrint('YPW35', N'Bảng kê đơn giá tính lương', 'SELECT * FROM [z@OutputName_YP_tmp35Price] ORDER BY ModelID, MachineID, ItemID', @Price);
+CALL YP_spRowsPrint('YPC35', N'Bảng kê đơn giá tính lương', 'SELECT * FROM [z@OutputName_YP_tmp35Price] ORDER BY ModelID, MachineID, ItemID', @Price);
+CALL YP_spRowsPrint('YPF35', N'Bảng kê đơn giá tính lương', 'SELECT * FROM [z@OutputName_YP_tmp35Price] ORDER BY ModelID, MachineID, ItemID', @Price);
+CALL YP_spRowsPrint('YPM35', N'Bảng kê đơn giá tính lương', 'SELECT * FROM [z@OutputName_YP_tmp35Price] ORDER BY ModelID, MachineID, ItemID', @Price);
+CALL YP_spRowsPrint('YPS35', N'Bảng kê đơn giá tính lương', 'SELECT * FROM [z@OutputName_YP_tmp35Price] ORDER BY ModelID, MachineID, ItemID', @Price);
+CALL YP_spRowsPrint('YPE35', N'Bảng kê đơn giá tính lương', 'SELECT * FROM [z@OutputName_YP_tmp35Price] ORDER BY ModelID, MachineID, ItemID', @Price);
+CALL YP_spRowsPrint('YPP35', N'Bảng kê đơn giá tính lương', 'SELECT * FROM [z@OutputName_YP_tmp35Price] ORDER BY ModelID, MachineID, ItemID', @Price);
+CALL YP_spRowsPrint('YPR35', N'Bảng kê đơn giá tính lương', 'SELECT * FROM [z@OutputName_YP_tmp35Price] ORDER BY ModelID, MachineID, ItemID', @Price);
+
+-- What waits for the next stage (61, YPZ91 what production owes: the order lines by stage; 62 the plans by stage) and for the
+-- stage before (YPW63).
+SET @Plan = 'ObjectName1:Khách hàng,SOID:Đơn bán,OrderID:Lệnh SX,StageID:Công đoạn,ItemID:Mã hàng,ItemName1:Tên hàng,QtyOrder:SL đặt:R,QtySche:SL kế hoạch:R,QtyDone:SL đã làm:R,QtyLeft:SL còn:R';
+CALL YP_spRowsPrint('YPW61', N'Hàng chờ công đoạn sau (1)', 'SELECT * FROM [z@OutputName_YP_tmp61General2] ORDER BY ObjectID, OrderID, RItemID, StageID, FItemID', @Plan);
+CALL YP_spRowsPrint('YPC61', N'Hàng chờ công đoạn sau (1)', 'SELECT * FROM [z@OutputName_YP_tmp61General2] ORDER BY ObjectID, OrderID, RItemID, StageID, FItemID', @Plan);
+CALL YP_spRowsPrint('YPF61', N'Hàng chờ công đoạn sau (1)', 'SELECT * FROM [z@OutputName_YP_tmp61General2] ORDER BY ObjectID, OrderID, RItemID, StageID, FItemID', @Plan);
+CALL YP_spRowsPrint('YPM61', N'Hàng chờ công đoạn sau (1)', 'SELECT * FROM [z@OutputName_YP_tmp61General2] ORDER BY ObjectID, OrderID, RItemID, StageID, FItemID', @Plan);
+CALL YP_spRowsPrint('YPS61', N'Hàng chờ công đoạn sau (1)', 'SELECT * FROM [z@OutputName_YP_tmp61General2] ORDER BY ObjectID, OrderID, RItemID, StageID, FItemID', @Plan);
+CALL YP_spRowsPrint('YPZ91', N'Tình hình nợ sản xuất', 'SELECT * FROM [z@OutputName_YP_tmp91General2] ORDER BY ObjectID, OrderID, RItemID, StageID, ItemID', @Plan);
+SET @Sche = 'StageID:Công đoạn,WorkDate:Ngày,ShiftCode:Ca,MachineID:Máy,OrderID:Lệnh SX,ItemID:Mã hàng,ItemName1:Tên hàng,QtyOrder:SL đặt:R,QtySche:SL kế hoạch:R,QtyDone:SL đã làm:R,Remark:Ghi chú';
+CALL YP_spRowsPrint('YPW62', N'Hàng chờ công đoạn sau (2)', 'SELECT * FROM [z@OutputName_YP_tmp62General2] ORDER BY StageID, OrderID, ItemID', @Sche);
+CALL YP_spRowsPrint('YPC62', N'Hàng chờ công đoạn sau (2)', 'SELECT * FROM [z@OutputName_YP_tmp62General2] ORDER BY StageID, OrderID, ItemID', @Sche);
+CALL YP_spRowsPrint('YPF62', N'Hàng chờ công đoạn sau (2)', 'SELECT * FROM [z@OutputName_YP_tmp62General2] ORDER BY StageID, OrderID, ItemID', @Sche);
+CALL YP_spRowsPrint('YPM62', N'Hàng chờ công đoạn sau (2)', 'SELECT * FROM [z@OutputName_YP_tmp62General2] ORDER BY StageID, OrderID, ItemID', @Sche);
+CALL YP_spRowsPrint('YPS62', N'Hàng chờ công đoạn sau (2)', 'SELECT * FROM [z@OutputName_YP_tmp62General2] ORDER BY StageID, OrderID, ItemID', @Sche);
+CALL YP_spRowsPrint('YPW63', N'Hàng đợi công đoạn trước', 'SELECT * FROM [z@OutputName_YP_tmp63General] ORDER BY OrderID, ItemID',
+    'OrderID:Lệnh SX,ItemID:Mã hàng,ItemName1:Tên hàng,QtyOrder:SL đặt:R,QtySche:SL kế hoạch:R,QtyLeft:SL còn:R');
+
+-- The containers' packing lists: packages weighed once (YPP71), pallets and packages (YPP72), the sum by order and item (YPP73).
+CALL YP_spRowsPrint('YPP71', N'Bảng kê đóng Cont hàng cân 1 lần', 'SELECT * FROM [z@OutputName_YP_tmp71Packing1] ORDER BY PackNo',
+    'PackNo:Số kiện:R,IdentityID:Mã định danh,ContNo:Số Cont,OrderID:Đơn hàng,ItemID:Mã hàng,ItemName1:Tên hàng,QtyUM1:SL (1):R,QtyUM2:SL (2):R,KgNet:Kg tịnh:R,KgGross:Kg tổng:R');
+CALL YP_spRowsPrint('YPP72', N'Bảng kê đóng Cont hàng cân 2 lần', 'SELECT * FROM [z@OutputName_YP_tmp72Packing1] ORDER BY PackNo',
+    'PackNo:Số kiện:R,IdentityID:Mã định danh,ContNo:Số Cont,OrderID:Đơn hàng,ItemID:Mã hàng,ItemName1:Tên hàng,PackCount:Số gói:R,QtyUM1:SL (1):R,KgNet:Kg tịnh:R,KgGross:Kg tổng:R');
+CALL YP_spRowsPrint('YPP73', N'Bảng tổng hợp đóng Cont', 'SELECT * FROM [z@OutputName_YP_tmp73Packing1] ORDER BY ContNo, OrderID, ItemID',
+    'ContNo:Số Cont,ContType:Loại Cont,ObjectName1:Khách hàng,OrderID:Đơn hàng,ItemID:Mã hàng,ItemName1:Tên hàng,PackCount:Số kiện:R,PalletCount:Số pallet:R,QtyUM1:SL (1):R,KgNet:Kg tịnh:R,KgGross:Kg tổng:R');
+
+-- The trucks' deliveries (YPV41).
+CALL YP_spRowsPrint('YPV41', N'Báo cáo xe vận chuyển', 'SELECT * FROM [z@OutputName_YP_tmp41Truck1] ORDER BY DevDate, DevTruckID, DevShipNo, EntryID',
+    'DevDate:Ngày giao,DevTruckID:Xe,DevShipNo:Chuyến,EntryID:Phiếu,ObjectName1:Khách hàng,ItemID:Mã hàng,ItemName1:Tên hàng,QtyUM1:SL (1):R,QtyUM2:SL (2):R,DevAddr:Nơi giao');
+
+DROP PROCEDURE YP_spRowsPrint;
