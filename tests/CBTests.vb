@@ -246,17 +246,30 @@ Public Class CBTests
         zip.Dispose()
     End Sub
 
-    <Fact>
-    Public Sub CollectionRequestState_PrintsItsRowsIntoThePreview()
+    ' Each report prints its rows through its template into the preview (FR_frmMaster): a receipt of 500 taking over a collection
+    ' request of 800, and a payment request of 900 not yet paid.
+    <Theory>
+    <InlineData("CB01", "T9B-R1", "500")>
+    <InlineData("CB81", "T9B-Q1", "900 0 900")>
+    <InlineData("CB82", "T9B-Q4", "800 500 300")>
+    Public Sub Report_PrintsItsRowsIntoThePreview(code As String, key As String, amounts As String)
         Clear()
-        Request("T9BQ4", "DR", 0, 800D)
+        Request("T9BQ1", "DP", 0, 900D) : Request("T9BQ4", "DR", 0, 800D)
         Voucher("T9BR1", "CR", 0, 500D, "T9BQ4")
-        Dim screen = Session.Open("CB82")
+        Dim screen = Session.Open(code)
         Session.Find(Of AP_PrintListed)(screen, "AP_ObjectListed1").Text = Obj
         Session.Press(screen, "btnPrint")
-        Assert.Equal({"T9B-Q4 800 500 300"}, Rows("SELECT CONCAT(DocumentID, ' ', CAST(BaseAmtDP AS SIGNED), ' ', CAST(BaseAmtCP AS SIGNED), ' ', CAST(BaseAmtRM AS SIGNED)) " &
-                                                 "FROM `z" & JS_OutputName & "_CB_tmpDRTrial1`"))
-        Assert.Equal("CB82", screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single().ParaFR.ReportID)
+        Dim preview = screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Last()
+        Assert.Equal(code, preview.ParaFR.ReportID)
+        Dim lines As New List(Of String)
+        Dim walk As Action(Of Control) = Sub(c)
+                                             If TypeOf c Is DataGridView Then lines.AddRange(CType(c, DataGridView).Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join(" ", r.Cells.Cast(Of DataGridViewCell).Select(Function(x) CStr(If(x.FormattedValue, ""))))))
+                                             For Each child As Control In c.Controls
+                                                 walk(child)
+                                             Next
+                                         End Sub
+        walk(preview)
+        Assert.Single(lines, Function(l) (" " & l).Contains(" " & key & " ") AndAlso l.EndsWith(" " & amounts))
     End Sub
 
     ' A receipt of 100 USD booked at 23,000; revalued at the rate entered, the difference is a receipt (gain) or a payment (loss).
