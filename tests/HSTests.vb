@@ -272,6 +272,13 @@ Public Class HSTests
         Assert.Equal("HST1=9000000", Cells(grid, "SalaryAmt01").Split(" "c)(0))
     End Sub
 
+    ' HST1's and HST2's results of the period: HST1 on 9,000,000 time pay, 500,000 allowance and 2,000,000 advance; HST2 on 4,000,000.
+    Private Shared Sub Results()
+        Staff()
+        Exec("INSERT INTO HS_tblSalary (PeriodID, EmpRowID, SalaryInsur, SalaryAmt1, SalaryAmt, Allowance, IncomeAmt1, AdvanceAmt, RemainAmt) VALUES ('" & JS_PeriodID &
+             "', 'HST1', 5000000, 9000000, 9000000, 500000, 9500000, 2000000, 6000000), ('" & JS_PeriodID & "', 'HST2', 0, 4000000, 4000000, 0, 4000000, 0, 4000000)")
+    End Sub
+
     ' The reports on the results and slips of the period: time pay (HS33), what was paid (HS37) and is owed (HS40), and the cost of
     ' pay with the company's insurance (HS87).
     <Theory>
@@ -280,13 +287,38 @@ Public Class HSTests
     <InlineData("HS40", "DebtAmt", "HST1=5500000 HST2=4000000")>
     <InlineData("HS87", "SalaryExp", "HST1=10650000 HST2=4000000")>
     Public Sub SalaryReports_ShowThePeriodsResults(code As String, column As String, expected As String)
-        Staff()
-        Exec("INSERT INTO HS_tblSalary (PeriodID, EmpRowID, SalaryInsur, SalaryAmt1, SalaryAmt, Allowance, IncomeAmt1, AdvanceAmt, RemainAmt) VALUES ('" & JS_PeriodID &
-             "', 'HST1', 5000000, 9000000, 9000000, 500000, 9500000, 2000000, 6000000), ('" & JS_PeriodID & "', 'HST2', 0, 4000000, 4000000, 0, 4000000, 0, 4000000)")
+        Results()
         Exec("INSERT INTO HS_tblPayment (MRowID, BranchID, PeriodID, IsAdvance, BankObjID) VALUES ('HSTP', 'CN01', '" & JS_PeriodID & "', 1, 'B')")
         Exec("INSERT INTO HS_tblPaymentDetail (MRowID, EmpRowID, Amount) VALUES ('HSTP', 'HST1', 2500000)")
         Dim screen = Session.Open(code)
         Session.Press(screen, "btnGrid")
         Assert.Equal(expected, Cells(Session.Find(Of GridView)(screen, "dgbGrid"), column))
+    End Sub
+
+    ' The reports' prints (their first option, by employee): Print opens the templates of the code and previews the results, HST2's
+    ' 500,000 of product pay among them.
+    <Theory>
+    <InlineData("HS32", "HST1", "6,000,000")>
+    <InlineData("HS34", "HST2", "500,000")>
+    <InlineData("HS35", "HST2", "3,500,000")>
+    <InlineData("HS87", "HST1", "10,650,000")>
+    <InlineData("HS89", "HST1", "9,500,000")>
+    Public Sub SalaryReports_PrintTheResults(code As String, emp As String, amount As String)
+        Results()
+        Exec("UPDATE HS_tblSalary SET SalaryAmt1 = 3500000, SalaryAmt2 = 500000 WHERE EmpRowID = 'HST2'")
+        Dim screen = Session.Open(code)
+        Session.Press(screen, "btnPrint")
+        Dim texts As New List(Of String)
+        Dim walk As Action(Of Control) = Sub(c)
+                                             If TypeOf c Is DataGridView Then texts.AddRange(CType(c, DataGridView).Rows.Cast(Of DataGridViewRow).SelectMany(Function(r) r.Cells.Cast(Of DataGridViewCell).Select(Function(x) CStr(If(x.FormattedValue, "")))))
+                                             For Each child As Control In c.Controls
+                                                 walk(child)
+                                             Next
+                                         End Sub
+        Dim preview = screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Last()
+        walk(preview)
+        preview.Close()
+        Assert.Contains(emp, texts)
+        Assert.Contains(amount, texts)
     End Sub
 End Class
