@@ -414,7 +414,8 @@ Public Class PMTests
         Assert.Contains("Hàng nhập thử", Print(reopened, "PR2", "FRPMPR201"))
         Assert.Equal({Item & " 7"}, Rows("SELECT CONCAT(ItemID, ' ', ROUND(QtyUM1)) FROM `z" & JS_OutputName & "_PM_tmpRequest`"))
     End Sub
-    ' A price comparison takes the line of the request whose number is typed, saves it with the vendor's quote, and reopens in the list.
+    ' A price comparison takes the line of the request whose number is typed, its quantity worked out in the item's other units, saves it
+    ' with the vendor's quote, and reopens in the list.
     <Fact>
     Public Sub Compare_TakesATypedRequestsLineAndSavesTheQuote()
         Clear()
@@ -436,8 +437,8 @@ Public Class PMTests
         Using Session.Answer(DialogResult.Cancel)
             Session.Press(screen, "btnSave")
         End Using
-        Dim saved = Rows("SELECT CONCAT(c.MRowID, ' ', i.PRDRowID, ' ', CAST(i.QtyUM AS UNSIGNED), ' ', CAST(i.Unit1Cost AS UNSIGNED)) FROM PM_tblCompareItem i JOIN PM_tblCompare c ON c.MRowID = i.MRowID WHERE c.StaffID = '" & Vendor & "'")
-        Assert.Equal("T9MPRD 6 12000", saved.Single().Substring(saved(0).IndexOf(" "c) + 1))
+        Dim saved = Rows("SELECT CONCAT(c.MRowID, ' ', i.PRDRowID, ' ', CAST(i.QtyUM AS UNSIGNED), ' ', CAST(i.QtyUM2 AS UNSIGNED), ' ', CAST(i.Unit1Cost AS UNSIGNED)) FROM PM_tblCompareItem i JOIN PM_tblCompare c ON c.MRowID = i.MRowID WHERE c.StaffID = '" & Vendor & "'")
+        Assert.Equal("T9MPRD 6 6 12000", saved.Single().Substring(saved(0).IndexOf(" "c) + 1))
         Dim reopened = Session.Open("PC")
         Pick(reopened, "MRowID", saved(0).Split(" "c)(0))
         ' Printed with the quotes, the vendor's quote goes to the preview beside the comparison.
@@ -571,7 +572,7 @@ Public Class PMTests
     Public Sub Picker_BringsTheSourcesLines(code As String, box As String, qty As String)
         Clear()
         Dim d = "CURDATE() - INTERVAL 1 DAY"
-        Exec("DELETE FROM PM_tblRequestItem WHERE RowID = 'T9XPRD' OR PRDRowID = 'T9XPRD'")
+        Exec("DELETE FROM PM_tblRequestItem WHERE RowID = 'T9XPRD'")
         Exec("DELETE FROM PM_tblOrderItem WHERE PRDRowID = 'T9XPRD' OR MPMRowID = 'T9XMP' OR SODRowID = 'T9XSOD' OR RowID = 'T9XPOD'")
         Exec("DELETE FROM PM_tblReceiveItem WHERE PODRowID = 'T9XPOD'")
         Exec("DELETE FROM PM_tblCompareItem WHERE PRDRowID = 'T9XPRD'")

@@ -170,7 +170,7 @@ END //
 CREATE PROCEDURE PM_spCompareItem_GPR(IN SessionID VARCHAR(20), IN IsLoad BOOLEAN)
 BEGIN
     SELECT d.MRowID AS PRMRowID, d.RowID AS PRDRowID, r.RequestID AS PRID, r.RequestDate AS PRDate, d.ItemID, c.ItemName1, d.ColorID,
-           d.SizeID, c.UMID1 AS UMID, c.UMID1, c.UMID2, c.UMID3, c.Factor1, c.Factor3, d.QtyUM1 AS QtyUM, d.QtyUM1, d.QtyUM2, d.QtyUM3,
+           d.SizeID, c.UMID1 AS UMID, c.UMID1, c.UMID2, c.UMID3, c.Factor1, c.Factor3, c.iDecUM1, c.iDecUM2, c.iDecUM3, d.QtyUM1 AS QtyUM, d.QtyUM1, d.QtyUM2, d.QtyUM3,
            d.DevDate, d.Remark1, '' AS RowID, '' AS MRowID, 0 AS iVendorGet, '' AS Vendor0ID, '' AS Vendor1ID, '' AS Vendor2ID,
            '' AS Vendor3ID, 0 AS Unit0Cost, 0 AS Unit1Cost, 0 AS Unit2Cost, 0 AS Unit3Cost, 0 AS iLocked,
            d.QtyUM1 - IFNULL((SELECT SUM(k.QtyUM1) FROM PM_tblCompareItem k WHERE k.PRDRowID = d.RowID), 0) AS QtyUM1RM
@@ -187,7 +187,7 @@ END //
 CREATE PROCEDURE PM_spCompareItem_GOR(IN SessionID VARCHAR(20), IN IsLoad BOOLEAN)
 BEGIN
     SELECT d.MRowID AS PRMRowID, d.RowID AS PRDRowID, r.RequireID AS PRID, r.RequireDate AS PRDate, d.FItemID AS ItemID, c.ItemName1,
-           d.FColorID AS ColorID, d.FSizeID AS SizeID, c.UMID1 AS UMID, c.UMID1, c.UMID2, c.UMID3, c.Factor1, c.Factor3,
+           d.FColorID AS ColorID, d.FSizeID AS SizeID, c.UMID1 AS UMID, c.UMID1, c.UMID2, c.UMID3, c.Factor1, c.Factor3, c.iDecUM1, c.iDecUM2, c.iDecUM3,
            d.QtyUM1 AS QtyUM, d.QtyUM1, d.QtyUM2, 0 AS QtyUM3, d.DateTime2 AS DevDate, d.Remark1, '' AS RowID, '' AS MRowID,
            0 AS iVendorGet, '' AS Vendor0ID, '' AS Vendor1ID, '' AS Vendor2ID, '' AS Vendor3ID, 0 AS Unit0Cost, 0 AS Unit1Cost,
            0 AS Unit2Cost, 0 AS Unit3Cost, 0 AS iLocked,
