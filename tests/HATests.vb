@@ -315,4 +315,29 @@ Public Class HATests
         Dim rows = Enumerable.Range(0, grid.RowCount).Where(Function(i) CStr(grid.GetRowCellValue(i, "EmpID")).StartsWith("HAT"))
         Assert.Equal(expected, String.Join(" ", rows.Select(Function(i) grid.GetRowCellValue(i, "EmpID") & "=" & CDec(grid.GetRowCellValue(i, column)).ToString("0.##"))))
     End Sub
+
+    ' HA51's print, as its screen runs under HT61: the detailed lines (option 1, HT61.1) and the totals an employee (option 2, HT61.2)
+    ' preview HAT1's 8 hours on shift HATW, one day worked.
+    <Theory>
+    <InlineData(1, "FRHT61101", "HATW 8 0 0 0 0 1 0")>
+    <InlineData(2, "FRHT61201", "HAT1 Nhân viên 1  8 0 0 0 0 0 1 0")>
+    Public Sub TimeSheet_PrintsTheLinesOrTheTotals(opt As Byte, template As String, expected As String)
+        Staff()
+        TimeRows()
+        Dim screen = Session.Open("HA51")
+        Session.Find(Of Welvotro.AP.AP_Option2Chk)(screen, "AP_Option2Chk1").ValueGrp = opt
+        Session.Press(screen, "btnPrint")
+        Dim preview = screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Last()
+        Dim texts As New List(Of String)
+        Dim walk As Action(Of Control) = Sub(c)
+                                             If TypeOf c Is DataGridView Then texts.AddRange(CType(c, DataGridView).Rows.Cast(Of DataGridViewRow).SelectMany(Function(r) r.Cells.Cast(Of DataGridViewCell).Select(Function(x) CStr(If(x.FormattedValue, "")))))
+                                             For Each child As Control In c.Controls
+                                                 walk(child)
+                                             Next
+                                         End Sub
+        walk(preview)
+        Assert.Equal(template, Session.Find(Of Control)(preview, "lblMRowID").Text)
+        Assert.Contains(expected, String.Join(" ", texts))
+        preview.Close()
+    End Sub
 End Class
