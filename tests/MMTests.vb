@@ -411,6 +411,7 @@ Public Class MMTests
     <InlineData("MM67", Material, "27.5")>
     <InlineData("MM76", "T38Q-13", "18")>
     <InlineData("MM80", "T38O-11", "12")>
+    <InlineData("MOTR", "T38O-11", "12")>
     <InlineData("MM81", "T38O-11", "18")>
     <InlineData("MM83", "T38O-11", "21")>
     <InlineData("MM85", "T38E-11", "50")>

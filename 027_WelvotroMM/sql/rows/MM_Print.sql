@@ -1,5 +1,5 @@
 -- The MM reports' prints (ReportID = menu code), as OM's and DM's reports print theirs: a title, column headers and one data band
--- over the table that the report's procedure writes, z<OutputName>_MM_tmp<Name> (MM46 sums MM45's by order and material).
+-- over the table that the report's procedure writes, z<OutputName>_MM_tmp<Name> (MM46 sums MM45's by order and material; MOTR, MM80's screen under its own code, prints MM80's table).
 INSERT INTO FR_tblFastReport (MRowID, ReportID, ReportName1, ReportName2, ReportTitle1, ReportTitle2, FolderName, FileName, FileSource, iRow) VALUES
 ('FRMM4501', 'MM45', N'Bảng kê nguyên liệu sử dụng', 'MM45', N'BẢNG KÊ NGUYÊN LIỆU SỬ DỤNG', 'MM45', 'MM', 'MM45.frx', N'<?xml version="1.0" encoding="utf-8"?>
 <Report ReportInfo.Name="MM45">
@@ -64,6 +64,15 @@ INSERT INTO FR_tblFastReport (MRowID, ReportID, ReportName1, ReportName2, Report
     <DataBand Name="Data1" Top="55.25" Width="718.2" Height="18.9" DataSource="DT1"><TextObject Name="d1" Left="0.0" Width="89.8" Height="18.9" Text="[DT1.OrderID]"/><TextObject Name="d2" Left="89.8" Width="89.8" Height="18.9" Text="[DT1.OrderDate]"/><TextObject Name="d3" Left="179.6" Width="89.8" Height="18.9" Text="[DT1.FItemID]"/><TextObject Name="d4" Left="269.3" Width="89.8" Height="18.9" Text="[DT1.ItemName1]"/><TextObject Name="d5" Left="359.1" Width="89.8" Height="18.9" Text="[DT1.UMID1]"/><TextObject Name="d6" Left="448.9" Width="89.8" Height="18.9" Text="[DT1.QtyUM1]" HorzAlign="Right"/><TextObject Name="d7" Left="538.7" Width="89.8" Height="18.9" Text="[DT1.QtyMF]" HorzAlign="Right"/><TextObject Name="d8" Left="628.4" Width="89.8" Height="18.9" Text="[DT1.Remark]"/></DataBand>
   </ReportPage>
 </Report>', 1),
+('FRMOTR01', 'MOTR', N'Giám sát tiến độ sản xuất', 'MOTR', N'GIÁM SÁT TIẾN ĐỘ SẢN XUẤT', 'MOTR', 'MM', 'MOTR.frx', N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="MOTR">
+  <Dictionary><TableDataSource Name="DT1" ReferenceName="Data.DT1" Enabled="true"/></Dictionary>
+  <ReportPage Name="Page1">
+    <ReportTitleBand Name="Title1" Width="718.2" Height="28.35"><TextObject Name="t1" Width="718.2" Height="28.35" Text="GIÁM SÁT TIẾN ĐỘ SẢN XUẤT" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/></ReportTitleBand>
+    <ColumnHeaderBand Name="Head1" Top="32.35" Width="718.2" Height="18.9"><TextObject Name="h1" Left="0.0" Width="89.8" Height="18.9" Text="Lệnh" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h2" Left="89.8" Width="89.8" Height="18.9" Text="Ngày" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h3" Left="179.6" Width="89.8" Height="18.9" Text="Mã hàng" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h4" Left="269.3" Width="89.8" Height="18.9" Text="Tên hàng" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h5" Left="359.1" Width="89.8" Height="18.9" Text="ĐVT" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h6" Left="448.9" Width="89.8" Height="18.9" Text="Số lượng" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h7" Left="538.7" Width="89.8" Height="18.9" Text="Đã nhập" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h8" Left="628.4" Width="89.8" Height="18.9" Text="Ghi chú" Font="Tahoma, 8pt, style=Bold"/></ColumnHeaderBand>
+    <DataBand Name="Data1" Top="55.25" Width="718.2" Height="18.9" DataSource="DT1"><TextObject Name="d1" Left="0.0" Width="89.8" Height="18.9" Text="[DT1.OrderID]"/><TextObject Name="d2" Left="89.8" Width="89.8" Height="18.9" Text="[DT1.OrderDate]"/><TextObject Name="d3" Left="179.6" Width="89.8" Height="18.9" Text="[DT1.FItemID]"/><TextObject Name="d4" Left="269.3" Width="89.8" Height="18.9" Text="[DT1.ItemName1]"/><TextObject Name="d5" Left="359.1" Width="89.8" Height="18.9" Text="[DT1.UMID1]"/><TextObject Name="d6" Left="448.9" Width="89.8" Height="18.9" Text="[DT1.QtyUM1]" HorzAlign="Right"/><TextObject Name="d7" Left="538.7" Width="89.8" Height="18.9" Text="[DT1.QtyMF]" HorzAlign="Right"/><TextObject Name="d8" Left="628.4" Width="89.8" Height="18.9" Text="[DT1.Remark]"/></DataBand>
+  </ReportPage>
+</Report>', 1),
 ('FRMM8101', 'MM81', N'Lệnh SX/GC: Tình trạng thực hiện', 'MM81', N'LỆNH SX/GC: TÌNH TRẠNG THỰC HIỆN', 'MM81', 'MM', 'MM81.frx', N'<?xml version="1.0" encoding="utf-8"?>
 <Report ReportInfo.Name="MM81">
   <Dictionary><TableDataSource Name="DT1" ReferenceName="Data.DT1" Enabled="true"/></Dictionary>
@@ -117,6 +126,7 @@ INSERT INTO FR_tblFastReportSQL (MRowID, DataID, SQLQuery, IsPivot) VALUES
 ('FRMM6701', 'DT1', 'SELECT * FROM [z@OutputName_MM_tmpMPplan] ORDER BY ItemGrpID, ItemID, ColorID, SizeID', 1),
 ('FRMM7601', 'DT1', 'SELECT * FROM [z@OutputName_MM_tmpMRlogs2] ORDER BY RequireDate, MRID, MODate, MOID', 1),
 ('FRMM8001', 'DT1', 'SELECT * FROM [z@OutputName_MM_tmpOrderFtrack] ORDER BY OrderDate, OrderID, iRow', 1),
+('FRMOTR01', 'DT1', 'SELECT * FROM [z@OutputName_MM_tmpOrderFtrack] ORDER BY OrderDate, OrderID, iRow', 1),
 ('FRMM8101', 'DT1', 'SELECT * FROM [z@OutputName_MM_tmpMOTrialF2] ORDER BY MODate, MOID, FItemID', 1),
 ('FRMM8301', 'DT1', 'SELECT * FROM [z@OutputName_MM_tmpMOBalM2] ORDER BY MOID, ItemID, ColorID, SizeID', 1),
 ('FRMM8501', 'DT1', 'SELECT * FROM [z@OutputName_MM_tmpMOListME2] ORDER BY DocumentDate, DocumentID, MOID', 1),
