@@ -400,6 +400,25 @@ Public Class MMTests
         Assert.Equal(expected, CDec(rows.GetRowCellValue(row, field)).ToString("0.##"))
     End Sub
 
+    ' MM45's and MM46's pivot reads the table their procedure writes: on OrderReceived's receipt, the pivot file holds its document.
+    <Theory>
+    <InlineData("MM45")>
+    <InlineData("MM46")>
+    Public Sub MaterialUsedPivot_HoldsTheReceiptsMaterialLine(code As String)
+        OrderReceived()
+        Dim screen = Session.Open(code)
+        Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date1 = Today
+        Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date2 = Today
+        Dim pivot = IO.Path.Combine(IO.Path.GetTempPath(), screen.Name & ".xlsx")
+        IO.File.Delete(pivot)
+        Session.Press(screen, "btnPivot")
+        Dim zip As Object = Reflection.Assembly.Load("System.IO.Compression.FileSystem, Version=4.0.0.0, Culture=neutral, PublicKeyToken=b77a5c561934e089").GetType("System.IO.Compression.ZipFile").GetMethod("OpenRead").Invoke(Nothing, {pivot})
+        Using sheet As New IO.StreamReader(CType(zip.GetEntry("xl/worksheets/sheet1.xml").Open(), IO.Stream))
+            Assert.Contains(">T38E-12<", sheet.ReadToEnd())
+        End Using
+        zip.Dispose()
+    End Sub
+
     ' The reports' prints preview the rows each report wrote (its template over its table): on OrderReceived's order with 5 of its
     ' material moved to another order, made on a request of 30 and with the product's norm (2.5 and 10 % loss), beside an open plan of
     ' 10 products, each preview shows the line of the order, document, request or material with a known figure.

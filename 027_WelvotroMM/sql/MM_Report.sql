@@ -113,7 +113,7 @@ DELIMITER ;
 DELIMITER //
 
 -- Bảng kê nguyên liệu sử dụng (MM45 detail, MM46 summary): the materials that the receipts of products (MF; OF, OT outsourcing) used
--- against their orders, dated Date1..Date2, on MM_rptMaterialX's filters. Fills z<OutputName>_MM_tmpMaterialU.
+-- against their orders, dated Date1..Date2, on MM_rptMaterialX's filters. Fills z<OutputName>_MM_tmpMaterialU2, which the screen's pivot and prints read.
 CREATE PROCEDURE MM_rptMaterialU(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN SOID VARCHAR(50), IN MPID VARCHAR(50),
     IN MOID VARCHAR(50), IN ObjectID VARCHAR(50), IN StageID VARCHAR(50), IN RItemID VARCHAR(50), IN FItemID VARCHAR(50), IN MItemID VARCHAR(50),
     IN iTrans TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN CreatorID VARCHAR(20), IN OutputName VARCHAR(100))
@@ -147,7 +147,7 @@ BEGIN
        AND (IFNULL(MItemID, '') IN ('', '%') OR m.MItemID = MItemID
             OR (MItemID = '<Listed>' AND m.MItemID IN (SELECT k.PrintID FROM MM_tmpPick k WHERE k.ListID = 'CLI')))
      ORDER BY e.DocumentDate, e.DocumentID, m.iRow;
-    SET @MM_tbl = CONCAT('`z', REPLACE(CONCAT(IFNULL(OutputName, ''), '_MM_tmpMaterialU'), '`', '``'), '`');
+    SET @MM_tbl = CONCAT('`z', REPLACE(CONCAT(IFNULL(OutputName, ''), '_MM_tmpMaterialU2'), '`', '``'), '`');
     SET @MM_sql = CONCAT('DROP TABLE IF EXISTS ', @MM_tbl);
     PREPARE MM_stmt FROM @MM_sql; EXECUTE MM_stmt; DEALLOCATE PREPARE MM_stmt;
     SET @MM_sql = CONCAT('CREATE TABLE ', @MM_tbl, ' AS SELECT t.* FROM MM_tmpOut t');

@@ -119,8 +119,8 @@ INSERT INTO FR_tblFastReport (MRowID, ReportID, ReportName1, ReportName2, Report
   </ReportPage>
 </Report>', 1);
 INSERT INTO FR_tblFastReportSQL (MRowID, DataID, SQLQuery, IsPivot) VALUES
-('FRMM4501', 'DT1', 'SELECT * FROM [z@OutputName_MM_tmpMaterialU] ORDER BY DocumentDate, DocumentID, MOID', 1),
-('FRMM4601', 'DT1', 'SELECT t.MOID, t.ItemID, MAX(t.ItemName1) AS ItemName1, MAX(t.UM1Name) AS UM1Name, SUM(t.QtyUM1) AS QtyUM1, SUM(t.CostAmt) AS CostAmt FROM [z@OutputName_MM_tmpMaterialU] t GROUP BY t.MOID, t.ItemID ORDER BY t.MOID, t.ItemID', 1),
+('FRMM4501', 'DT1', 'SELECT * FROM [z@OutputName_MM_tmpMaterialU2] ORDER BY DocumentDate, DocumentID, MOID', 1),
+('FRMM4601', 'DT1', 'SELECT t.MOID, t.ItemID, MAX(t.ItemName1) AS ItemName1, MAX(t.UM1Name) AS UM1Name, SUM(t.QtyUM1) AS QtyUM1, SUM(t.CostAmt) AS CostAmt FROM [z@OutputName_MM_tmpMaterialU2] t GROUP BY t.MOID, t.ItemID ORDER BY t.MOID, t.ItemID', 1),
 ('FRMM4701', 'DT1', 'SELECT * FROM [z@OutputName_MM_tmpMaterialM] ORDER BY DocumentDate, DocumentID', 1),
 ('FRMM4801', 'DT1', 'SELECT * FROM [z@OutputName_MM_tmpEvaluation] ORDER BY DocumentDate, DocumentID, MItemID', 1),
 ('FRMM6701', 'DT1', 'SELECT * FROM [z@OutputName_MM_tmpMPplan] ORDER BY ItemGrpID, ItemID, ColorID, SizeID', 1),
