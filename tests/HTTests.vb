@@ -5,7 +5,7 @@
 ' (HT31, HT39), the monthly totals (HT98) and the monthly time sheet (HT62) from the sheets' lines, and the shift list (HTS) with
 ' the default shifts (HT42), the shift plan (HTW), overtime (HTO), HTH's day columns, piece rates (HTP), series ratios (HTCS), leave
 ' adjustments and rules (HT58, HT59), HT35's corrected scans, HT36's days worked, item ratios (HTCI), bonus lines (HTB), HTW's and HTO's Excel
-' sheets and the reports (HT61, HT68, HT72, HT63-HT81). Employees, the department and the scans are put in as rows.
+' sheets and the reports (HT61, HT68, HT72, HT63-HT81) with their prints. Employees, the department and the scans are put in as rows.
 <Collection("Program")>
 Public Class HTTests
     Private Shared Sub Exec(sql As String)
@@ -286,12 +286,10 @@ Public Class HTTests
         Session.Press(screen, "btnSave")
         Assert.Equal(period, CStr(Scalar("SELECT GROUP_CONCAT(PeriodID) FROM AD_tblPeriodList WHERE WorkDay1 = 22")))
     End Sub
-    ' The time reports (HT61, HT68, HT72) and those on HT_rptBase (HT63-HT81) from a month's entries, opened in turn in one main window: the
-    ' clock's day (HTT1 7.5 hours, 30 minutes late), a time sheet (HTT1 on HTT8 with an
+    ' A month's entries for the reports: the clock's day (HTT1 7.5 hours, 30 minutes late), a time sheet (HTT1 on HTT8 with an
     ' overtime hour) and a paid day off (HTT2), overtime registered, a shift plan (HTTP where HTT1 worked HTT8), pieces of one's own and of a
     ' group shared by hours (8:4), a series ratio of 2, a rate sheet, the leave days of HTT1's job title and an adjustment of 2 days.
-    <Fact>
-    Public Sub Reports_ShowTheRowsOfTheMonthsEntries()
+    Private Shared Sub ReportRows()
         Rows()
         Dim d1 = "'" & Day1.ToString("yyyy-MM-dd") & "'", d2 = "'" & Day1.AddDays(1).ToString("yyyy-MM-dd") & "'"
         Exec("INSERT IGNORE INTO CL_tblJobTitle (JobTitleID, JobTitleName1) VALUES ('HTTJ', 'Thợ')")
@@ -310,6 +308,12 @@ Public Class HTTests
         Exec("INSERT INTO HT_tblSeniorDay (JobTitleID, Month1, Month2, DayOff) VALUES ('HTTJ', 0, 999, 12)")
         Exec("INSERT INTO HT_tblSeniorAdj (EmpID, YearID, DayAdj) VALUES ('HTT1', " & Day1.Year & ", 2)")
         Exec("INSERT INTO HT_tblMachineWork (EmpRowID, WorkDate, ShiftID, ScanCount, WorkHour, LateMin) VALUES ('HTT1', " & d1 & ", 'HTT8', 2, 7.5, 30)")
+    End Sub
+
+    ' The time reports (HT61, HT68, HT72) and those on HT_rptBase (HT63-HT81) from the month's entries, opened in turn in one main window.
+    <Fact>
+    Public Sub Reports_ShowTheRowsOfTheMonthsEntries()
+        ReportRows()
         Dim main As Form = Nothing, seen As New List(Of String)
         Dim cols = {"EmpID", "WorkHourT", "OverHour", "ShiftID", "OffDay2", "PlanShiftID", "QtyUM", "QtyConvert", "Price1", "SkillRate", "DayLeft", "LateMin", "WorkHour"}
         For Each code In {"HT61", "HT68", "HT72", "HT63", "HT64", "HT65", "HT66", "HT67", "HT71", "HT73", "HT76", "HT77", "HT78", "HT79", "HT81"}
@@ -336,6 +340,40 @@ Public Class HTTests
                       "HT78:Price1=1500.0000",
                       "HT79:EmpID=HTT1,SkillRate=1.2000",
                       "HT81:EmpID=HTT1,DayLeft=14.0000;EmpID=HTT2,DayLeft=-1.0000"}, seen)
+    End Sub
+
+    ' Each report's Print previews the month's entries through its template (FR_frmMaster), the lines of the test's own staff (HT77's and
+    ' HT78's of the series HTTS); HT68 prints its first rule (HT681), HT72 the template picked in its list.
+    <Fact>
+    Public Sub Reports_PrintTheRowsOfTheMonthsEntries()
+        ReportRows()
+        Dim main As Form = Nothing, seen As New List(Of String)
+        Dim shown As New Dictionary(Of String, String) From {
+            {"HT62", "1 0 0 0 9 0 1 0"}, {"HT63", "HTT1 Nhân viên 1 Tổ chấm công 1 0 1 2"}, {"HT64", "HTT8    2"}, {"HT65", "HTTP Nghỉ phép 8"},
+            {"HT66", "HTT2 Nhân viên 2 Tổ chấm công HTTP Nghỉ phép 1 0 1 8"}, {"HT67", "HTTP HTT8 Ca hành chính 9 1"}, {"HT68", "HTT8   30 0 Đi trễ"},
+            {"HT72", "HTT8   7.5 0 0 30 0"}, {"HT73", "HTTS Dòng thử     20"}, {"HT71", "HTT1 Nhân viên 1 Tổ chấm công HTTS Dòng thử     30"},
+            {"HT76", "HTT1 Nhân viên 1 Tổ chấm công HTTS Dòng thử 30 HTTS2 2 60"}, {"HT77", "HTTS Dòng thử     40 2"}, {"HT78", "HTTS Dòng thử     1,500"},
+            {"HT79", "HTT1 Nhân viên 1 Tổ chấm công 1.2 0 False 1"}, {"HT81", "12 2 0 14"}}
+        For Each code In shown.Keys
+            If main Is Nothing Then main = Session.Open(code).MdiParent Else Welvotro.AP.AP_Menu.MenuMdi(New JS_MenuAllow With {.MenuID = code})
+            Dim report = main.MdiChildren.Last(Function(f) f.Name.StartsWith("HT_rpt"))
+            If code = "HT72" Then Session.Enter(report, "cmbReportID", "FRHT7201")
+            Session.Press(report, "btnPrint")
+            Dim preview = main.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Last()
+            Dim lines As New List(Of String)
+            Dim walk As Action(Of Control) = Sub(c)
+                                                 If TypeOf c Is DataGridView Then lines.AddRange(CType(c, DataGridView).Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join(" ", r.Cells.Cast(Of DataGridViewCell).Select(Function(x) CStr(If(x.FormattedValue, ""))))))
+                                                 For Each child As Control In c.Controls
+                                                     walk(child)
+                                                 Next
+                                             End Sub
+            walk(preview)
+            lines = lines.Where(Function(l) l.Contains("HTT")).ToList()
+            seen.Add(code & ":" & Session.Find(Of Control)(preview, "lblMRowID").Text & ":" & If(lines.Any(Function(l) l.Contains(shown(code))), shown(code), String.Join(";", lines)))
+            preview.Close()
+            report.Dispose()
+        Next
+        Assert.Equal(shown.Select(Function(x) x.Key & ":FR" & If(x.Key = "HT68", "HT681", x.Key) & "01:" & x.Value), seen)
     End Sub
     ' The sheet that a screen's list shows with the memo given, after a reopen.
     Private Shared Function Listed(code As String, memo As String) As Boolean
