@@ -274,7 +274,8 @@ Public Class GATests
 
     ' The reports' prints: each code's Print previews its template over the rows its procedure wrote. A sale of 7000 in cash with 700
     ' output VAT on an invoice lacking its tax code, a cost of 300 on a cost centre, the receipt's line not invoiced (of any date), a
-    ' sales note not invoiced.
+    ' sales note not invoiced, a purchase of 400 with 40 input VAT on debt, a sale of 600 on debt, an internal transfer of 3 and an
+    ' outsourcing receipt of 800 not invoiced.
     <Fact>
     Public Sub Prints_PreviewTheReportsRows()
         Post("TGA-PR", "2030-03-15", "'1111', 7700, 0, '', '', '1'", "'5111', 0, 7000, '', '', '1'", "'33311', 0, 700, '', '', '1'",
@@ -287,8 +288,19 @@ Public Class GATests
         Exec("DELETE FROM GA_tblEntry WHERE MRowID = 'TGASI'")
         Exec("INSERT INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, TransID) VALUES ('TGASI', 'TGASI', '2030-03-15', 'SI')")
         Exec("INSERT INTO SM_tblDeliveryItem (RowID, MRowID, ItemID, QtyUM, BaseAmtBefVat, BaseAmtVat, iRow) VALUES ('TGASI1', 'TGASI', 'TGAI3', 2, 900, 90, 1)")
-        For Each c In {({"GA14", "5111"}, 7000D), ({"GA29", "TGAJ29"}, 300D), ({"GA32", "TGA0032"}, 700D), ({"GA34", "TGAI2"}, 500D), ({"GA36", "TGAI3"}, 900D),
-                       ({"GA39", "TGA0032"}, 700D), ({"GA43", "01"}, 7700D), ({"GA98", "01"}, 7700D), ({"GA99", "01"}, 7000D)}
+        Post("TGA-PR2", "2030-03-16", "'1561', 400, 0, '', '', '1'", "'1331', 40, 0, '', '', '1'", "'331', 0, 440, '', '', '1'", "'131', 600, 0, '', '', '2'", "'3387', 0, 600, '', '', '2'")
+        Exec("UPDATE GA_tblEntryDetail SET InvNo = 'TGA0031', InvDate = '2030-03-16', InvName = 'Nhà cung cấp GA', BaseAmtBefVat = 400, BaseAmtVat = 40 WHERE RowID = 'TGA-PR21'")
+        Exec("DELETE FROM IM_tblMoveItem WHERE MRowID = 'TGAIT'")
+        Exec("DELETE FROM MM_tblProductF WHERE MRowID = 'TGAOF'")
+        Exec("DELETE FROM GA_tblEntry WHERE MRowID IN ('TGAIT', 'TGAOF')")
+        Exec("INSERT INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, TransID) VALUES ('TGAIT', 'TGAIT', '2030-03-15', 'IT'), ('TGAOF', 'TGAOF', '2030-03-15', 'OF')")
+        Exec("INSERT INTO IM_tblMoveItem (RowID, MRowID, ItemID, QtyUM1, iRow) VALUES ('TGAIT1', 'TGAIT', 'TGAI4', 3, 1)")
+        Exec("INSERT INTO MM_tblProductF (RowID, MRowID, FItemID, QtyUM, AmtBefVat, iRow) VALUES ('TGAOF1', 'TGAOF', 'TGAI5', 4, 800, 1)")
+        For Each c In {({"GA11", "5111"}, 7000D), ({"GA12", "5111"}, 7000D), ({"GA13", "5111"}, 7000D), ({"GA14", "5111"}, 7000D), ({"GA15", "5111"}, 7000D),
+                       ({"GA21", "TGAJ29"}, 300D), ({"GA22", "TGAJ29"}, 300D), ({"GA29", "TGAJ29"}, 300D), ({"GA31", "TGA0031"}, 40D), ({"GA32", "TGA0032"}, 700D),
+                       ({"GA33", "TGAI4"}, 3D), ({"GA34", "TGAI2"}, 500D), ({"GA35", "TGAI5"}, 800D), ({"GA36", "TGAI3"}, 900D), ({"GA37", "TGA0031"}, 440D),
+                       ({"GA38", "TGA-PR2"}, 600D), ({"GA39", "TGA0032"}, 700D), ({"GA40", "TGA0031"}, 440D), ({"GA43", "01"}, 7700D), ({"GA98", "01"}, 7700D),
+                       ({"GA99", "01"}, 7000D)}
             Dim screen = Session.Open(c.Item1(0))
             Dim dates = screen.Controls.Find("AP_PeriodDate1", True)
             If dates.Length > 0 Then
