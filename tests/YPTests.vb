@@ -478,6 +478,11 @@ Public Class YPTests
             Exec("INSERT INTO YP_tblWageCalc (TransID, Date1, Date2, WorkDate, ShiftSub, DRowID, MachineID, EmpRowID, SalaQty, SalaAmt) VALUES ('" & t & "', CURDATE(), CURDATE(), CURDATE(), '2D1', 'YPTP" & t & "W', 'YPMAC1', 'YPER1', 100, 150)")
             Exec("INSERT IGNORE INTO YP_tblWagePrice (MRowID, TransID, ApplyDate) VALUES ('YPTP" & t & "P', '" & t & "', DATE_SUB(CURDATE(), INTERVAL 1 DAY))")
             Exec("INSERT IGNORE INTO YP_tblWagePriceItem (RowID, MRowID, MachineID, PriceStd) VALUES ('YPTP" & t & "P1', 'YPTP" & t & "P', 'YPMAC1', 2)")
+            Exec("INSERT IGNORE INTO YP_tblWageRate (MRowID, TransID, DepartID, ApplyDate) VALUES ('YPTP" & t & "R', '" & t & "', 'YPD2', DATE_SUB(CURDATE(), INTERVAL 1 DAY))")
+            Exec("INSERT IGNORE INTO YP_tblWageRateDetail (RowID, MRowID, MachineID, EmpRowID, EmpRate) VALUES ('YPTP" & t & "R1', 'YPTP" & t & "R', 'YPMAC1', 'YPER1', 1)")
+            Exec("INSERT IGNORE INTO YP_tblItemSheet (MRowID, MenuID, DepartID, WorkDate, ShiftSub) VALUES ('YPTP" & t & "K', '" & t & "O', 'YPD2', CURDATE(), '2D1')")
+            Exec("INSERT IGNORE INTO YP_tblItemSheetDetail (RowID, MRowID, MachineID, ItemID, SalaQty) VALUES ('YPTP" & t & "K1', 'YPTP" & t & "K', 'YPMAC1', 'YPITEM', 5)")
+            Exec("INSERT IGNORE INTO YP_tblItemSheetEmp (RowID, MRowID, EmpRowID, SalaHour) VALUES ('YPTP" & t & "K2', 'YPTP" & t & "K', 'YPER1', 8)")
         Next
         Requisition()
         Exec("UPDATE IM_tblRequire SET DevShipNo = '1' WHERE MRowID = 'YPTRQ'")
@@ -506,14 +511,18 @@ Public Class YPTests
         Dim main = Session.Open("YPZ82").MdiParent
         Dim failed As New List(Of String)
         Using Session.Answer(DialogResult.OK)
-            For Each pair In {"YPY32 YPY38 YPY35 YPW31 YPW32 YPW35 YPC32 YPC38 YPC35 YPF32 YPF38 YPF35 YPM31 YPM38 YPM35 YPS35 YPE33 YPE35 YPE38 YPP31 YPP35 YPR38 YPR35 YPZ82=YPMAC1",
-                              "YPY33 YPW36 YPW44 YPC33 YPF33 YPM33 YPS36 YPE36 YPE39 YPP36 YPR33 YPZ83=YPE1",
-                              "YPW61 YPW62 YPW63 YPC61 YPC62 YPF61 YPF62 YPM61 YPM62 YPS61 YPS62 YPZ91=YPMO1", "YPP71=YPTI1", "YPP72=YPTP1", "YPP73=YPCONT", "YPV41=YPRQ1"}
+            For Each pair In {"YPY32 YPY38 YPY35 YPW31 YPW32 YPW35 YPC32 YPC38 YPC35 YPF32 YPF38 YPF35 YPM31 YPM38 YPM35 YPS35 YPE33 YPE35 YPE38 YPP31 YPP35 YPR38 YPR35 YPZ82 " &
+                              "YPY31 YPC31 YPF31 YPS31 YPE31 YPR31 YPM32 YPS32 YPE32 YPP32 YPR32 YPZ81=YPMAC1",
+                              "YPY33 YPW36 YPW44 YPC33 YPF33 YPM33 YPS36 YPE36 YPE39 YPP36 YPR33 YPZ83 YPY36 YPC36 YPF36 YPM36 YPR36 " &
+                              "YPY39 YPC39 YPF39 YPM39 YPR39 YPW39 YPS39 YPP39 YPY34 YPW34 YPC34 YPF34 YPM34 YPS34 YPE34 YPP34 YPR34 " &
+                              "YPY37 YPW37 YPC37 YPF37 YPM37 YPS37 YPE37 YPP37 YPR37=YPE1",
+                              "YPW61 YPW62 YPW63 YPC61 YPC62 YPF61 YPF62 YPM61 YPM62 YPS61 YPS62 YPZ91 YPC41 YPC42 YPC43=YPMO1", "YPP71=YPTI1", "YPP72=YPTP1", "YPP73=YPCONT", "YPV41 YPVR1 YPVR2=YPRQ1"}
                 For Each code In pair.Split("="c)(0).Split(" "c)
                     JS_dtAllow = Nothing
-                    Welvotro.AP.AP_Menu.MenuMdi(New JS_MenuAllow With {.MenuID = code})
+                    Welvotro.AP.AP_Menu.MenuMdi(New JS_MenuAllow With {.MenuID = code.Substring(0, 5 - If(code.StartsWith("YPVR"), 1, 0))})
                     Application.DoEvents()
                     Dim screen = main.ActiveMdiChild
+                    Dim bar = "JS_PrintBar1", button = "btnPrint"
                     Select Case code.Substring(3)
                         Case "62", "63"
                             Session.Enter(screen, "slkDepartID", "YPD2")
@@ -521,9 +530,17 @@ Public Class YPTests
                             Session.Enter(screen, "optShift", "2D")
                         Case "71", "72", "73"
                             Session.Find(Of Welvotro.AP.AP_ucPrintListed)(screen, "AP_ucCont1").Text = "YPCONT"
-                            Session.Enter(Session.Find(Of Control)(screen, "AP_ucReportList1"), "cmbReportID", "FR" & code & "01")
+                        Case "R1", "R2"
+                            ' The delivery orders: the print bar's Print loads the lines; its Grid button prints the day's orders
+                            ' (YPVR1), the action bar's Print the focused line's trip (YPVR2).
+                            Session.Press(Session.Find(Of Control)(screen, bar), button)
+                            Dim grid = Session.Find(Of GridView)(screen, "dgbItem")
+                            grid.FocusedRowHandle = Enumerable.Range(0, grid.RowCount).Single(Function(i) CStr(grid.GetRowCellValue(i, "EntryID")) = "YPRQ1")
+                            If code = "YPVR1" Then button = "btnGrid" Else bar = "JS_ActionBar1"
                     End Select
-                    Session.Press(Session.Find(Of Control)(screen, "JS_PrintBar1"), "btnPrint")
+                    ' These screens print the template picked in their report list.
+                    If "YPP71 YPP72 YPP73 YPS32".Contains(code) Then Session.Enter(Session.Find(Of Control)(screen, "AP_ucReportList1"), "cmbReportID", "FR" & code & "01")
+                    Session.Press(Session.Find(Of Control)(screen, bar), button)
                     Dim preview = TryCast(main.ActiveMdiChild, Welvotro.FR.FR_frmMaster)
                     Dim shown = If(preview Is Nothing, "", Session.Find(Of Control)(preview, "lblMRowID").Text & " " & Printed(preview))
                     If Not shown.StartsWith("FR" & code & "01 ") OrElse Not shown.Contains(pair.Split("="c)(1)) Then failed.Add(code)

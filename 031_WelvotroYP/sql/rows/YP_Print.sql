@@ -49,6 +49,20 @@ CALL YP_spRowsPrint('YPM38', N'Kiểm tra công sản phẩm', 'SELECT * FROM [z
 CALL YP_spRowsPrint('YPR38', N'Kiểm tra công sản phẩm', 'SELECT * FROM [z@OutputName_YP_tmp38Group] ORDER BY WorkDate, MachineID, ShiftSub, ItemID', @Work);
 CALL YP_spRowsPrint('YPZ82', N'Kiểm tra sản lượng', 'SELECT * FROM [z@OutputName_YP_tmp82General1] ORDER BY WorkDate, MachineID, ShiftSub, ItemID', @Work);
 
+-- The day's machine lines (31 of the other lines), the period's (32 of the other lines) and every line's (YPZ81).
+CALL YP_spRowsPrint('YPY31', N'Lịch sản xuất: Sợi', 'SELECT * FROM [z@OutputName_YP_tmp31Yarn] ORDER BY MachineID, ShiftSub, ItemID', @Work);
+CALL YP_spRowsPrint('YPC31', N'Lịch sản xuất: Tráng ghép', 'SELECT * FROM [z@OutputName_YP_tmp31Coated] ORDER BY MachineID, ShiftSub, ItemID', @Work);
+CALL YP_spRowsPrint('YPF31', N'Lịch sản xuất: In flexo', 'SELECT * FROM [z@OutputName_YP_tmp31Flexo] ORDER BY MachineID, ShiftSub, ItemID', @Work);
+CALL YP_spRowsPrint('YPS31', N'Lịch sản xuất: Hàng cắt, lộn và PE', 'SELECT * FROM [z@OutputName_YP_tmp31Split] ORDER BY MachineID, ShiftSub, ItemID', @Work);
+CALL YP_spRowsPrint('YPE31', N'Lịch sản xuất: Hoàn tất', 'SELECT * FROM [z@OutputName_YP_tmp31Ended] ORDER BY MachineID, ShiftSub, ItemID', @Work);
+CALL YP_spRowsPrint('YPR31', N'Lịch sản xuất: Tái chế', 'SELECT * FROM [z@OutputName_YP_tmp31Recycle] ORDER BY MachineID, ShiftSub, ItemID', @Work);
+CALL YP_spRowsPrint('YPM32', N'Báo cáo sản xuất: In màng', 'SELECT * FROM [z@OutputName_YP_tmp32Mbrane1] ORDER BY WorkDate, MachineID, ShiftSub, ItemID', @Work);
+CALL YP_spRowsPrint('YPS32', N'Báo cáo sản xuất: Hàng cắt, lộn và PE', 'SELECT * FROM [z@OutputName_YP_tmp32Split1] ORDER BY WorkDate, MachineID, ShiftSub, ItemID', @Work);
+CALL YP_spRowsPrint('YPE32', N'Báo cáo sản xuất: Hoàn tất', 'SELECT * FROM [z@OutputName_YP_tmp32Ended1] ORDER BY WorkDate, MachineID, ShiftSub, ItemID', @Work);
+CALL YP_spRowsPrint('YPP32', N'Báo cáo sản xuất: Đóng gói', 'SELECT * FROM [z@OutputName_YP_tmp32Package1] ORDER BY WorkDate, MachineID, ShiftSub, ItemID', @Work);
+CALL YP_spRowsPrint('YPR32', N'Báo cáo sản xuất: Tái chế', 'SELECT * FROM [z@OutputName_YP_tmp32Recycle1] ORDER BY WorkDate, MachineID, ShiftSub, ItemID', @Work);
+CALL YP_spRowsPrint('YPZ81', N'Báo cáo sản xuất tổng hợp', 'SELECT * FROM [z@OutputName_YP_tmp81General2] ORDER BY WorkDate, MachineID, ShiftSub, ItemID', @Work);
+
 -- The wage by worker (33) and by worker and day (YPE39).
 SET @Sum = 'DepartID:Bộ phận,DepartName:Tên bộ phận,EmpID:Mã NV,EmpName:Họ tên,SalaQty:SL tính lương:R,SalaHour:Giờ công:R,SalaAmt:Tiền lương:R';
 CALL YP_spRowsPrint('YPY33', N'Kiểm công tính lương', 'SELECT * FROM [z@OutputName_YP_tmp33Group] ORDER BY DepartID, EmpID', @Sum);
@@ -58,6 +72,17 @@ CALL YP_spRowsPrint('YPM33', N'Kiểm công tính lương', 'SELECT * FROM [z@Ou
 CALL YP_spRowsPrint('YPR33', N'Kiểm công tính lương', 'SELECT * FROM [z@OutputName_YP_tmp33Group] ORDER BY DepartID, EmpID', @Sum);
 CALL YP_spRowsPrint('YPE39', N'Báo cáo tổng lương: Hoàn tất', 'SELECT * FROM [z@OutputName_YP_tmp39Weave] ORDER BY DepartID, EmpID, WorkDate', CONCAT('WorkDate:Ngày,', @Sum));
 
+-- The wage by worker and day of the other lines (39).
+SET @Day = CONCAT('WorkDate:Ngày,', @Sum);
+CALL YP_spRowsPrint('YPY39', N'Báo cáo tổng lương', 'SELECT * FROM [z@OutputName_YP_tmp39Group] ORDER BY DepartID, EmpID, WorkDate', @Day);
+CALL YP_spRowsPrint('YPC39', N'Báo cáo tổng lương', 'SELECT * FROM [z@OutputName_YP_tmp39Group] ORDER BY DepartID, EmpID, WorkDate', @Day);
+CALL YP_spRowsPrint('YPF39', N'Báo cáo tổng lương', 'SELECT * FROM [z@OutputName_YP_tmp39Group] ORDER BY DepartID, EmpID, WorkDate', @Day);
+CALL YP_spRowsPrint('YPM39', N'Báo cáo tổng lương', 'SELECT * FROM [z@OutputName_YP_tmp39Group] ORDER BY DepartID, EmpID, WorkDate', @Day);
+CALL YP_spRowsPrint('YPR39', N'Báo cáo tổng lương', 'SELECT * FROM [z@OutputName_YP_tmp39Group] ORDER BY DepartID, EmpID, WorkDate', @Day);
+CALL YP_spRowsPrint('YPW39', N'Báo cáo tổng lương: Dệt', 'SELECT * FROM [z@OutputName_YP_tmp39Weave] ORDER BY DepartID, EmpID, WorkDate', @Day);
+CALL YP_spRowsPrint('YPS39', N'Báo cáo tổng lương: Hàng cắt, lộn và PE', 'SELECT * FROM [z@OutputName_YP_tmp39Weave] ORDER BY DepartID, EmpID, WorkDate', @Day);
+CALL YP_spRowsPrint('YPP39', N'Báo cáo tổng lương: Đóng gói', 'SELECT * FROM [z@OutputName_YP_tmp39Weave] ORDER BY DepartID, EmpID, WorkDate', @Day);
+
 -- The wage by worker, day and machine line (36, YPW44, YPZ83).
 SET @Wage = 'WorkDate:Ngày,ShiftSub:Ca,MachineID:Máy,ItemID:Mã hàng,ItemName1:Tên hàng,EmpID:Mã NV,EmpName:Họ tên,SalaQty:SL tính lương:R,Price:Đơn giá:R,SalaHour:Giờ công:R,SalaAmt:Tiền lương:R';
 CALL YP_spRowsPrint('YPW36', N'Báo cáo chi tiết lương SX (Dệt)', 'SELECT * FROM [z@OutputName_YP_tmp36Weave] ORDER BY WorkDate, EmpID, MachineID', @Wage);
@@ -66,6 +91,36 @@ CALL YP_spRowsPrint('YPS36', N'Báo cáo lương sản xuất: Hàng cắt, lộ
 CALL YP_spRowsPrint('YPE36', N'Báo cáo lương sản xuất: Hoàn tất', 'SELECT * FROM [z@OutputName_YP_tmp36Ended1] ORDER BY WorkDate, EmpID, MachineID', @Wage);
 CALL YP_spRowsPrint('YPP36', N'Báo cáo lương sản xuất: Đóng gói', 'SELECT * FROM [z@OutputName_YP_tmp36Package1] ORDER BY WorkDate, EmpID, MachineID', @Wage);
 CALL YP_spRowsPrint('YPZ83', N'Báo cáo lương tổng hợp', 'SELECT * FROM [z@OutputName_YP_tmp83General] ORDER BY WorkDate, EmpID, MachineID', @Wage);
+
+CALL YP_spRowsPrint('YPY36', N'Báo cáo chi tiết lương SX', 'SELECT * FROM [z@OutputName_YP_tmp36Group] ORDER BY WorkDate, EmpID, MachineID', @Wage);
+CALL YP_spRowsPrint('YPC36', N'Báo cáo chi tiết lương SX', 'SELECT * FROM [z@OutputName_YP_tmp36Group] ORDER BY WorkDate, EmpID, MachineID', @Wage);
+CALL YP_spRowsPrint('YPF36', N'Báo cáo chi tiết lương SX', 'SELECT * FROM [z@OutputName_YP_tmp36Group] ORDER BY WorkDate, EmpID, MachineID', @Wage);
+CALL YP_spRowsPrint('YPM36', N'Báo cáo chi tiết lương SX', 'SELECT * FROM [z@OutputName_YP_tmp36Group] ORDER BY WorkDate, EmpID, MachineID', @Wage);
+CALL YP_spRowsPrint('YPR36', N'Báo cáo chi tiết lương SX', 'SELECT * FROM [z@OutputName_YP_tmp36Group] ORDER BY WorkDate, EmpID, MachineID', @Wage);
+
+-- The other work sheets' lines and workers (37).
+SET @Other = 'WorkDate:Ngày,ShiftSub:Ca,DepartID:Bộ phận,MachineID:Máy,ItemID:Mã hàng,ItemName1:Tên hàng,StepID:Công đoạn,SalaQty:SL tính lương:R,EmpID:Mã NV,EmpName:Họ tên,EmpHour:Giờ công:R';
+CALL YP_spRowsPrint('YPY37', N'Bảng kê công việc khác', 'SELECT * FROM [z@OutputName_YP_tmp37Other] ORDER BY WorkDate, DepartID, MachineID, EmpID', @Other);
+CALL YP_spRowsPrint('YPW37', N'Bảng kê công việc khác', 'SELECT * FROM [z@OutputName_YP_tmp37Other] ORDER BY WorkDate, DepartID, MachineID, EmpID', @Other);
+CALL YP_spRowsPrint('YPC37', N'Bảng kê công việc khác', 'SELECT * FROM [z@OutputName_YP_tmp37Other] ORDER BY WorkDate, DepartID, MachineID, EmpID', @Other);
+CALL YP_spRowsPrint('YPF37', N'Bảng kê công việc khác', 'SELECT * FROM [z@OutputName_YP_tmp37Other] ORDER BY WorkDate, DepartID, MachineID, EmpID', @Other);
+CALL YP_spRowsPrint('YPM37', N'Bảng kê công việc khác', 'SELECT * FROM [z@OutputName_YP_tmp37Other] ORDER BY WorkDate, DepartID, MachineID, EmpID', @Other);
+CALL YP_spRowsPrint('YPS37', N'Bảng kê công việc khác', 'SELECT * FROM [z@OutputName_YP_tmp37Other] ORDER BY WorkDate, DepartID, MachineID, EmpID', @Other);
+CALL YP_spRowsPrint('YPE37', N'Bảng kê công việc khác', 'SELECT * FROM [z@OutputName_YP_tmp37Other] ORDER BY WorkDate, DepartID, MachineID, EmpID', @Other);
+CALL YP_spRowsPrint('YPP37', N'Bảng kê công việc khác', 'SELECT * FROM [z@OutputName_YP_tmp37Other] ORDER BY WorkDate, DepartID, MachineID, EmpID', @Other);
+CALL YP_spRowsPrint('YPR37', N'Bảng kê công việc khác', 'SELECT * FROM [z@OutputName_YP_tmp37Other] ORDER BY WorkDate, DepartID, MachineID, EmpID', @Other);
+
+-- The wage rates in force (34).
+SET @Rate = 'DepartID:Bộ phận,DepartName:Tên bộ phận,ApplyDate:Ngày áp dụng,ModelID:Kiểu máy,ProdLineID:Dây chuyền,MachineID:Máy,KindID:Loại,EmpID:Mã NV,EmpName:Họ tên,EmpRate:Hệ số:R';
+CALL YP_spRowsPrint('YPY34', N'Bảng kê hệ số lương', 'SELECT * FROM [z@OutputName_YP_tmp34Rate] ORDER BY DepartID, ModelID, ProdLineID, MachineID, EmpID', @Rate);
+CALL YP_spRowsPrint('YPW34', N'Bảng kê hệ số lương', 'SELECT * FROM [z@OutputName_YP_tmp34Rate] ORDER BY DepartID, ModelID, ProdLineID, MachineID, EmpID', @Rate);
+CALL YP_spRowsPrint('YPC34', N'Bảng kê hệ số lương', 'SELECT * FROM [z@OutputName_YP_tmp34Rate] ORDER BY DepartID, ModelID, ProdLineID, MachineID, EmpID', @Rate);
+CALL YP_spRowsPrint('YPF34', N'Bảng kê hệ số lương', 'SELECT * FROM [z@OutputName_YP_tmp34Rate] ORDER BY DepartID, ModelID, ProdLineID, MachineID, EmpID', @Rate);
+CALL YP_spRowsPrint('YPM34', N'Bảng kê hệ số lương', 'SELECT * FROM [z@OutputName_YP_tmp34Rate] ORDER BY DepartID, ModelID, ProdLineID, MachineID, EmpID', @Rate);
+CALL YP_spRowsPrint('YPS34', N'Bảng kê hệ số lương', 'SELECT * FROM [z@OutputName_YP_tmp34Rate] ORDER BY DepartID, ModelID, ProdLineID, MachineID, EmpID', @Rate);
+CALL YP_spRowsPrint('YPE34', N'Bảng kê hệ số lương', 'SELECT * FROM [z@OutputName_YP_tmp34Rate] ORDER BY DepartID, ModelID, ProdLineID, MachineID, EmpID', @Rate);
+CALL YP_spRowsPrint('YPP34', N'Bảng kê hệ số lương', 'SELECT * FROM [z@OutputName_YP_tmp34Rate] ORDER BY DepartID, ModelID, ProdLineID, MachineID, EmpID', @Rate);
+CALL YP_spRowsPrint('YPR34', N'Bảng kê hệ số lương', 'SELECT * FROM [z@OutputName_YP_tmp34Rate] ORDER BY DepartID, ModelID, ProdLineID, MachineID, EmpID', @Rate);
 
 -- The wage prices in force (35).
 SET @Price = 'ApplyDate:Ngày áp dụng,ModelID:Kiểu máy,MachineID:Máy,MachineName1:Tên máy,KindID:Loại,ItemID:Mã hàng,StepID:Công đoạn,UMID:ĐVT,PriceStd:Đơn giá chuẩn:R,PriceRate:Hệ số:R,PriceOver:Đơn giá vượt:R';
@@ -97,6 +152,12 @@ CALL YP_spRowsPrint('YPS62', N'Hàng chờ công đoạn sau (2)', 'SELECT * FRO
 CALL YP_spRowsPrint('YPW63', N'Hàng đợi công đoạn trước', 'SELECT * FROM [z@OutputName_YP_tmp63General] ORDER BY OrderID, ItemID',
     'OrderID:Lệnh SX,ItemID:Mã hàng,ItemName1:Tên hàng,QtyOrder:SL đặt:R,QtySche:SL kế hoạch:R,QtyLeft:SL còn:R');
 
+-- What the coating line still owes of the open production orders (41-43).
+SET @Owed = 'OrderID:Lệnh SX,OrderDate:Ngày lệnh,ItemID:Mã hàng,ItemName1:Tên hàng,QtyOrder:SL đặt:R,QtyDone:SL đã làm:R,QtyOwed:SL còn nợ:R';
+CALL YP_spRowsPrint('YPC41', N'Tình hình nợ sản xuất: Tráng ghép (1)', 'SELECT * FROM [z@OutputName_YP_tmp41Coated] ORDER BY OrderDate, OrderID, ItemID', @Owed);
+CALL YP_spRowsPrint('YPC42', N'Tình hình nợ sản xuất: Tráng ghép (2)', 'SELECT * FROM [z@OutputName_YP_tmp42Coated] ORDER BY OrderDate, OrderID, ItemID', @Owed);
+CALL YP_spRowsPrint('YPC43', N'Tình hình nợ sản xuất: Tráng ghép (3)', 'SELECT * FROM [z@OutputName_YP_tmp43Coated] ORDER BY OrderDate, OrderID, ItemID', @Owed);
+
 -- The containers' packing lists: packages weighed once (YPP71), pallets and packages (YPP72), the sum by order and item (YPP73).
 CALL YP_spRowsPrint('YPP71', N'Bảng kê đóng Cont hàng cân 1 lần', 'SELECT * FROM [z@OutputName_YP_tmp71Packing1] ORDER BY PackNo',
     'PackNo:Số kiện:R,IdentityID:Mã định danh,ContNo:Số Cont,OrderID:Đơn hàng,ItemID:Mã hàng,ItemName1:Tên hàng,QtyUM1:SL (1):R,QtyUM2:SL (2):R,KgNet:Kg tịnh:R,KgGross:Kg tổng:R');
@@ -108,5 +169,11 @@ CALL YP_spRowsPrint('YPP73', N'Bảng tổng hợp đóng Cont', 'SELECT * FROM 
 -- The trucks' deliveries (YPV41).
 CALL YP_spRowsPrint('YPV41', N'Báo cáo xe vận chuyển', 'SELECT * FROM [z@OutputName_YP_tmp41Truck1] ORDER BY DevDate, DevTruckID, DevShipNo, EntryID',
     'DevDate:Ngày giao,DevTruckID:Xe,DevShipNo:Chuyến,EntryID:Phiếu,ObjectName1:Khách hàng,ItemID:Mã hàng,ItemName1:Tên hàng,QtyUM1:SL (1):R,QtyUM2:SL (2):R,DevAddr:Nơi giao');
+
+-- The delivery orders' prints (YPVR): the day's delivery orders (YPVR1, the print bar's Grid button) and a trip's dispatch order
+-- (YPVR2, the action bar's Print), both over the lines the screen loads for printing.
+SET @Dev = 'DevDate:Ngày giao,DevTruckID:Xe,DevShipNo:Chuyến,EntryID:Phiếu,ObjectName1:Khách hàng,ItemID:Mã hàng,ItemName1:Tên hàng,QtyUM1:SL (1):R,QtyUM2:SL (2):R,DevAddr:Nơi giao';
+CALL YP_spRowsPrint('YPVR1', N'Lệnh giao hàng', 'SELECT * FROM [z@OutputName_YP_tmpDeliveryRequire] ORDER BY DevDate, DevTruckID, EntryID, RowID', @Dev);
+CALL YP_spRowsPrint('YPVR2', N'Lệnh xuất hàng', 'SELECT * FROM [z@OutputName_YP_tmpDeliveryRequire] ORDER BY DevDate, DevTruckID, EntryID, RowID', @Dev);
 
 DROP PROCEDURE YP_spRowsPrint;
