@@ -28,9 +28,12 @@ Public Class HRTests
 
     ' Each test leaves no employee or allowance of its own behind, for the other parts' tests count the branch's.
     Public Sub Dispose() Implements IDisposable.Dispose
-        For Each t In {"EmpList", "EmpJob", "EmpContract", "EmpSalary", "EmpBank", "EmpQuit", "EmpAcciHist", "EmpAddr"}
+        For Each t In {"EmpList", "EmpJob", "EmpContract", "EmpSalary", "EmpBank", "EmpQuit", "EmpAcciHist", "EmpAddr", "EmpAcciInsur", "EmpFamily",
+                         "EmpPunish", "EmpUniform", "FoodsEmp", "Maternity"}
             Exec("DELETE FROM HR_tbl" & t & " WHERE EmpRowID = '" & Emp & "'")
         Next
+        Exec("DELETE FROM HR_tblEmpSalaryA WHERE RowID = 'THR1P'")
+        Exec("DELETE FROM HR_tblMaternityDetail WHERE RowID = 'THR1P'")
         For Each t In {"Allowance", "AllowanceApply", "AllowanceGift"}
             Exec("DELETE FROM HR_tbl" & t & " WHERE AllowanceID IN ('THRA', 'THRG')")
         Next
@@ -200,19 +203,44 @@ Public Class HRTests
     End Sub
 
     ' Each report's Print previews its template (ReportID the menu code) over the rows its procedure wrote: the employee's row that the
-    ' report takes, dated from the report's date ({1} ten days before, {2} on it, {3} five days after), shows in the preview.
+    ' report takes, dated from the report's date ({1} ten days before, {2} on it, {3} five days after, {4} thirty years before), shows in
+    ' the preview (HR79's head count by job title, without the employee's code).
     <Theory>
-    <InlineData("HR43", "HR_tblEmpSalary (RowID, EmpRowID, Date1, IsTrial) VALUES ('THR1P', '{0}', '{1}', 1)", "Nhân viên HR")>
-    <InlineData("HR45", "HR_tblEmpContract (RowID, EmpRowID, DocumentID, Date1, Date2) VALUES ('THR1P', '{0}', 'HĐ-THR1', '{1}', '{3}')", "HĐ-THR1")>
-    <InlineData("HR61", "HR_tblEmpQuit (RowID, EmpRowID, DecisionNo, iPause, Date1, Date2) VALUES ('THR1P', '{0}', 'QĐ-THR1', 1, '{1}', '{3}')", "QĐ-THR1")>
-    <InlineData("HR62", "HR_tblEmpQuit (RowID, EmpRowID, DecisionNo, iPause, Date1) VALUES ('THR1P', '{0}', 'QĐ-THR1', 0, '{2}')", "QĐ-THR1")>
-    <InlineData("HR65", "HR_tblEmpAcciHist (RowID, EmpRowID, AcciType, AcciDate) VALUES ('THR1P', '{0}', 'Ngã giàn giáo', '{2}')", "Ngã giàn giáo")>
-    <InlineData("HR66", "HR_tblEmpAddr (RowID, EmpRowID, Addr, Date1, IsRent) VALUES ('THR1P', '{0}', '12 Ngõ Trọ', '{1}', 1)", "12 Ngõ Trọ")>
+    <InlineData("HR43", "INSERT INTO HR_tblEmpSalary (RowID, EmpRowID, Date1, IsTrial) VALUES ('THR1P', '{0}', '{1}', 1)", "Nhân viên HR")>
+    <InlineData("HR45", "INSERT INTO HR_tblEmpContract (RowID, EmpRowID, DocumentID, Date1, Date2) VALUES ('THR1P', '{0}', 'HĐ-THR1', '{1}', '{3}')", "HĐ-THR1")>
+    <InlineData("HR61", "INSERT INTO HR_tblEmpQuit (RowID, EmpRowID, DecisionNo, iPause, Date1, Date2) VALUES ('THR1P', '{0}', 'QĐ-THR1', 1, '{1}', '{3}')", "QĐ-THR1")>
+    <InlineData("HR62", "INSERT INTO HR_tblEmpQuit (RowID, EmpRowID, DecisionNo, iPause, Date1) VALUES ('THR1P', '{0}', 'QĐ-THR1', 0, '{2}')", "QĐ-THR1")>
+    <InlineData("HR65", "INSERT INTO HR_tblEmpAcciHist (RowID, EmpRowID, AcciType, AcciDate) VALUES ('THR1P', '{0}', 'Ngã giàn giáo', '{2}')", "Ngã giàn giáo")>
+    <InlineData("HR66", "INSERT INTO HR_tblEmpAddr (RowID, EmpRowID, Addr, Date1, IsRent) VALUES ('THR1P', '{0}', '12 Ngõ Trọ', '{1}', 1)", "12 Ngõ Trọ")>
+    <InlineData("HR31", "INSERT INTO HR_tblFoodsEmp (MRowID, EmpRowID, FoodsID, WorkDate, Quantity) VALUES ('THR1P', '{0}', 'THRF', '{2}', 2)", "THRF")>
+    <InlineData("HR35", "INSERT INTO HR_tblMaternity (MRowID, EmpRowID, FetusDate) VALUES ('THR1P', '{0}', '{3}'); INSERT INTO HR_tblMaternityDetail (RowID, MRowID, AlertDate, Remark) VALUES ('THR1P', 'THR1P', '{2}', 'Khám thai THR1')", "Khám thai THR1")>
+    <InlineData("HR41", "UPDATE HR_tblEmpList SET P_Mobile = '0909THR1' WHERE EmpRowID = '{0}'", "0909THR1")>
+    <InlineData("HR42", "UPDATE HR_tblEmpList SET EnterDate = '{2}', P_Mobile = '0909THR1' WHERE EmpRowID = '{0}'", "0909THR1")>
+    <InlineData("HR44", "INSERT INTO HR_tblEmpSalary (RowID, EmpRowID, DocumentID, Date1, iDueDay, IsTrial) VALUES ('THR1P', '{0}', 'QĐ-THR1', '{1}', 12, 1)", "QĐ-THR1")>
+    <InlineData("HR46", "INSERT INTO HR_tblEmpSalary (RowID, EmpRowID, DocumentID, Date1, iDueDay) VALUES ('THR1P', '{0}', 'QĐ-THR1', '{1}', 12)", "QĐ-THR1")>
+    <InlineData("HR47", "INSERT INTO HR_tblEmpSalary (RowID, EmpRowID, DocumentID, Date1) VALUES ('THR1A', '{0}', '', '2020-01-01'), ('THR1P', '{0}', 'QĐ-THR1', '{2}')", "QĐ-THR1")>
+    <InlineData("HR48", "INSERT INTO HR_tblEmpContract (RowID, EmpRowID, DocumentID, Date1, Date2) VALUES ('THR1P', '{0}', 'HĐ-THR1', '{2}', '{3}')", "HĐ-THR1")>
+    <InlineData("HR49", "INSERT INTO HR_tblEmpContract (RowID, EmpRowID, DocumentID, Date1, Date2) VALUES ('THR1P', '{0}', 'HĐ-THR1', '{1}', '{3}')", "HĐ-THR1")>
+    <InlineData("HR51", "INSERT INTO HR_tblEmpBank (RowID, EmpRowID, AcctNo, Date1) VALUES ('THR1P', '{0}', '0071000123', '{1}')", "0071000123")>
+    <InlineData("HR63", "INSERT INTO HR_tblEmpSalary (RowID, EmpRowID, DocumentID, Date1, IsSI) VALUES ('THR1P', '{0}', 'QĐ-THR1', '{1}', 1)", "QĐ-THR1")>
+    <InlineData("HR64", "INSERT INTO HR_tblEmpAcciInsur (RowID, EmpRowID, Date1, Remark1) VALUES ('THR1P', '{0}', '{1}', 'BH tai nạn THR1')", "BH tai nạn THR1")>
+    <InlineData("HR67", "UPDATE HR_tblEmpList SET BirthDay = '1950-01-01' WHERE EmpRowID = '{0}'", "Nhân viên HR")>
+    <InlineData("HR71", "", "Nhân viên HR")>
+    <InlineData("HR72", "UPDATE HR_tblEmpList SET BirthDay = '{4}' WHERE EmpRowID = '{0}'", "Nhân viên HR")>
+    <InlineData("HR73", "INSERT INTO HR_tblEmpFamily (RowID, EmpRowID, FullName, BirthDay) VALUES ('THR1P', '{0}', 'Con THR1', '{1}')", "Con THR1")>
+    <InlineData("HR74", "INSERT INTO HR_tblEmpSalary (RowID, EmpRowID, Date1) VALUES ('THR1P', '{0}', '{1}'); INSERT INTO HR_tblEmpSalaryA (RowID, RefRowID, AllowanceID, Remark) VALUES ('THR1P', 'THR1P', 'THRA', 'Phụ cấp THR1')", "Phụ cấp THR1")>
+    <InlineData("HR76", "INSERT INTO HR_tblEmpPunish (RowID, EmpRowID, PunishNo, PunishDate) VALUES ('THR1P', '{0}', 'KL-THR1', '{2}')", "KL-THR1")>
+    <InlineData("HR77", "INSERT INTO HR_tblEmpUniform (RowID, EmpRowID, DocumentID, DocumentDate) VALUES ('THR1P', '{0}', 'CP-THR1', '{2}')", "CP-THR1")>
+    <InlineData("HR79", "INSERT IGNORE INTO CL_tblJobTitle (JobTitleID, JobTitleName1) VALUES ('THRJ', 'Thợ HR'); UPDATE HR_tblEmpJob SET JobTitleID = 'THRJ' WHERE EmpRowID = '{0}'", "Thợ HR")>
+    <InlineData("HR80", "INSERT INTO HR_tblEmpJob (RowID, EmpRowID, BranchID, Date1, DecisionNo) VALUES ('THR1P', '{0}', 'CN01', '{2}', 'QĐ-THR1')", "QĐ-THR1")>
     Public Sub Reports_PrintTheRowsTheyReport(code As String, row As String, shown As String)
         Employee()
         Dim screen = Session.Open(code)
         Dim d2 = Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date2
-        Exec("INSERT INTO " & String.Format(row, Emp, d2.AddDays(-10).ToString("yyyy-MM-dd"), d2.ToString("yyyy-MM-dd"), d2.AddDays(5).ToString("yyyy-MM-dd")))
+        For Each statement In String.Format(row, Emp, d2.AddDays(-10).ToString("yyyy-MM-dd"), d2.ToString("yyyy-MM-dd"), d2.AddDays(5).ToString("yyyy-MM-dd"),
+                                      d2.AddYears(-30).ToString("yyyy-MM-dd")).Split({"; "}, StringSplitOptions.RemoveEmptyEntries)
+            Exec(statement)
+        Next
         Session.Press(screen, "btnPrint")
         Dim preview = screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Last()
         Dim texts As New List(Of String)
@@ -226,7 +254,7 @@ Public Class HRTests
         walk(preview)
         preview.Close()
         screen.Close()
-        Assert.Contains(Emp, String.Join(" ", texts))
+        If code <> "HR79" Then Assert.Contains(Emp, String.Join(" ", texts))
         Assert.Contains(shown, String.Join(" ", texts))
     End Sub
 End Class
