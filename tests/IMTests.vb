@@ -638,23 +638,45 @@ Public Class IMTests
         Assert.Equal({Item & " " & S1 & " 3"}, Enumerable.Range(0, lines.RowCount).Select(Function(i) lines.GetRowCellValue(i, "ItemID") & " " & lines.GetRowCellValue(i, "StoreID") & " " & CDec(lines.GetRowCellValue(i, "QtyUM1")).ToString("0.##")))
     End Sub
 
-    ' Each report's Print previews its template (FR_frmMaster) over the rows its procedure left: the item entered shows in it.
+    ' Each report's Print previews its template (FR_frmMaster) over the rows its procedure left: the item entered (IM88: the document) shows in it.
     <Theory>
     <InlineData("IM11")> <InlineData("IM12")> <InlineData("IM24")> <InlineData("IM46")> <InlineData("IM72")>
     <InlineData("IM81")> <InlineData("IM86")> <InlineData("IM89")> <InlineData("IM91")> <InlineData("IM96")>
+    <InlineData("IM13")> <InlineData("IM14")> <InlineData("IM15")> <InlineData("IM19")> <InlineData("IM20")> <InlineData("IM25")>
+    <InlineData("IM27")> <InlineData("IM29")> <InlineData("IM42")> <InlineData("IM43")> <InlineData("IM44")> <InlineData("IM45")>
+    <InlineData("IM71")> <InlineData("IM73")> <InlineData("IM74")> <InlineData("IM77")> <InlineData("IM82")> <InlineData("IM83")>
+    <InlineData("IM84")> <InlineData("IM85")> <InlineData("IM88")> <InlineData("IM92")> <InlineData("IM94")>
     Public Sub Report_PrintPreviewsItsRows(code As String)
         Clear()
         Stock("II", S1, 10D, 1000D, Today)
-        Dim issue = CStr(Stock("IE", S1, 4D, 400D, Today).ListPosition()("MRowID"))
+        Dim doc = Stock("IE", S1, 4D, 400D, Today).ListPosition()
+        Dim issue = CStr(doc("MRowID"))
         Select Case code
             Case "IM81" : Move("IT", S1, S2, 2D)
+            Case "IM44", "IM82" : Move("IX", S1, "", 2D)
             Case "IM86" : Exec("UPDATE IM_tblEntryItem SET ProjID = 'T9MPJ' WHERE MRowID = '" & issue & "'")
-            Case "IM91"
+            Case "IM77" : Exec("UPDATE IM_tblEntryItem SET IdentityID = 'T9MID' WHERE MRowID = '" & issue & "'")
+            Case "IM85" : Exec("UPDATE IM_tblEntryItem SET MachineID = 'T9MMC' WHERE MRowID = '" & issue & "'")
+            Case "IM83" : Exec("UPDATE GA_tblEntry SET TransID = 'IA' WHERE MRowID = '" & issue & "'")
+            Case "IM84" : Exec("INSERT INTO GA_tblEntryDev (MRowID, DevTruckID) VALUES ('" & issue & "', 'T9MTR')")
+            Case "IM20"
+                Exec("DELETE FROM IM_tblSafetyStock WHERE MRowID = 'T9MSL'")
+                Exec("INSERT INTO IM_tblSafetyStock (MRowID, MenuID, Date1, Date2) VALUES ('T9MSL', 'IML', CURDATE() - INTERVAL 1 YEAR, CURDATE() + INTERVAL 1 YEAR)")
+                Exec("INSERT INTO IM_tblSafetyStockItem (MRowID, ItemID, MinQty, MaxQty) VALUES ('T9MSL', '" & Item & "', 12, 15)")
+            Case "IM27"
+                Dim rec As New IM_clsRecord With {.iSave = 2, .SessionID = JS_Funs.JS_NewID}
+                rec.ListLoad(" WHERE (1=0)")
+                rec.ListAdd()("StoreID") = S1
+                rec.ItemLoad(True)
+                Dim line = rec.ItemNew()
+                line("ItemID") = Item : line("StoreID") = S1 : line("QtyUM1") = 7D
+                Assert.True(rec.ItemSave() AndAlso rec.ListSave())
+            Case "IM91", "IM92", "IM94"
                 Exec("DELETE FROM IM_tblConfirmItem WHERE MRowID = 'T9MCF'") : Exec("DELETE FROM IM_tblConfirm WHERE MRowID = 'T9MCF'")
                 Exec("INSERT INTO IM_tblConfirm (MRowID, EntryID, EntryDate, TransID, StoreID) VALUES ('T9MCF', 'T9MCF', CURDATE(), 'ID', '" & S1 & "')")
                 Exec("INSERT INTO IM_tblConfirmItem (RowID, MRowID, IVDRowID, StoreID, QtyUM1) SELECT 'T9MCF1', 'T9MCF', RowID, StoreID, 4 FROM IM_tblEntryItem WHERE MRowID = '" & issue & "'")
-            Case "IM46"
-                Dim rs As New IM_clsRequire With {.Trans = New JS_clsTrans With {.TransID = "IR"}, .iSave = 2, .SessionID = JS_Funs.JS_NewID}
+            Case "IM42", "IM43", "IM45", "IM46"
+                Dim rs As New IM_clsRequire With {.Trans = New JS_clsTrans With {.TransID = If(code = "IM43" OrElse code = "IM46", "IR", "IS")}, .iSave = 2, .SessionID = JS_Funs.JS_NewID}
                 rs.ListLoad(" WHERE (1=0)")
                 rs.ListAdd()
                 rs.ItemLoad(True)
@@ -663,9 +685,11 @@ Public Class IMTests
                 Assert.True(rs.ItemSave() AndAlso rs.ListSave())
         End Select
         Dim screen = Session.Open(code)
-        Session.Find(Of AP.AP_ucPrintListed)(screen, "AP_ItemListed1").Text = Item
+        ' IM88 lists the documents (no item filter); its action bar's Print prints, its print bar's loads the grid.
+        Dim items As Object = If(code = "IM88", Nothing, Session.Find(Of Control)(screen, "AP_ItemListed1"))
+        If items IsNot Nothing Then items.Text = Item
         Using Session.Answer(DialogResult.OK)
-            Session.Press(screen, "btnPrint")
+            Session.Press(If(code = "IM88", Session.Find(Of Control)(screen, "JS_ActionBar1"), screen), "btnPrint")
         End Using
         Dim texts As New List(Of String)
         Dim walk As Action(Of Control) = Sub(c)
@@ -675,7 +699,7 @@ Public Class IMTests
                                              Next
                                          End Sub
         walk(screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single())
-        Assert.Contains(Item, texts)
+        Assert.Contains(If(code = "IM88", CStr(doc("DocumentID")), Item), texts)
     End Sub
 
     ' IE's BOM picker lists the approved internal receipts of its object and brings in, for the lines ticked, the materials of their
