@@ -421,7 +421,8 @@ Public Class MMTests
 
     ' The reports' prints preview the rows each report wrote (its template over its table): on OrderReceived's order with 5 of its
     ' material moved to another order, made on a request of 30 and with the product's norm (2.5 and 10 % loss), beside an open plan of
-    ' 10 products, each preview shows the line of the order, document, request or material with a known figure.
+    ' 10 products (the request and the order laid on it for MM63 and MM64) and beside Machines' category (MM56, MM57), each preview shows
+    ' the line of the order, document, request, plan, material or machine with a known figure.
     <Theory>
     <InlineData("MM45", "T38E-12", "24")>
     <InlineData("MM46", "T38O-11", "24")>
@@ -436,7 +437,26 @@ Public Class MMTests
     <InlineData("MM85", "T38E-11", "50")>
     <InlineData("MM87", "T38E-12", "12")>
     <InlineData("MM88", "T38O-11", "21")>
+    <InlineData("MM41", "T38E-12", "12")>
+    <InlineData("MM42", "T38O-11", "12")>
+    <InlineData("MM43", "T38E-11", "50")>
+    <InlineData("MM44", "T38O-11", "50")>
+    <InlineData("MM49", Product, "24")>
+    <InlineData("MM56", "T38C", "120")>
+    <InlineData("MM57", "T38A", "80")>
+    <InlineData("MM61", "T38P-13", "10")>
+    <InlineData("MM62", "T38P-13", "10")>
+    <InlineData("MM63", "T38Q-13", "30")>
+    <InlineData("MM64", "T38O-11", "30")>
+    <InlineData("MM68", "T38P-13", "10")>
+    <InlineData("MM69", "T38P-13", "10")>
+    <InlineData("MM71", "T38Q-13", "30")>
+    <InlineData("MM82", "T38O-11", "50")>
+    <InlineData("MM84", "T38O-11", "18")>
+    <InlineData("MM86", "T38E-12", "24")>
+    <InlineData("MM89", "T38O-11", "30")>
     Public Sub ReportPrint_PreviewsTheReportsRows(code As String, key As String, value As String)
+        If code.StartsWith("MM5") Then Machines()
         OrderReceived()
         Norm()
         Exec("REPLACE INTO MM_tblMove (MRowID, DocumentID, DocumentDate, TransID) VALUES ('T38V13', 'T38V-13', CURDATE(), 'MM')")
@@ -446,6 +466,7 @@ Public Class MMTests
         Exec("UPDATE MM_tblOrderF SET MRMRowID = 'T38Q13' WHERE RowID = 'T38F11'")
         Exec("REPLACE INTO MM_tblMaster (MRowID, MasterID, MasterDate) VALUES ('T38P13', 'T38P-13', CURDATE())")
         Exec("REPLACE INTO MM_tblMasterR (RowID, MRowID, ItemID, QtyUM1) VALUES ('T38R13', 'T38P13', '" & Product & "', 10)")
+        If code = "MM63" OrElse code = "MM64" Then Exec("UPDATE MM_tblRequireItem i, MM_tblOrderF f SET i.MPMRowID = 'T38P13', f.MPMRowID = 'T38P13' WHERE i.RowID = 'T38I13' AND f.RowID = 'T38F11'")
         Try
             Dim screen = Session.Open(code)
             For Each period In screen.Controls.Find("AP_PeriodDate1", True).OfType(Of Welvotro.AP.AP_ucPeriodDate)
@@ -469,6 +490,7 @@ Public Class MMTests
             Exec("DELETE FROM MM_tblRequireItem WHERE MRowID = 'T38Q13'")
             Exec("DELETE FROM MM_tblRequire WHERE MRowID = 'T38Q13'")
             Exec("CALL MM_spMaster_Del('T38P13')")
+            Exec("CALL MM_spMaster_Del('T38PS')")
         End Try
     End Sub
 
