@@ -686,21 +686,47 @@ Public Class SMTests
         Assert.Equal({"8 4"}, list.Rows.Cast(Of DataRow).Select(Function(r) CDec(r("DynT7G21")).ToString("0.##") & " " & CDec(r("DynT7G22")).ToString("0.##")).ToArray())
     End Sub
 
-    ' A report's Print previews its template (ReportID the menu code) over the rows the report wrote: the note T7SI-1 of 4 (SM14, SM42,
-    ' SM59), the order T7SX-1 (SM72), closed (SM66), approved (SM68), and its master plan T7SM-1 (SM71).
+    ' A report's Print previews its template (ReportID the menu code) over the rows the report wrote: the note T7SI-1 of 4 of the item
+    ' (SM11 and its screen's codes, SM14, SM41, SM42, SM59), a return T7ST-1 (SM15), the note's commission to the salesman (SM46), the order
+    ' T7SX-1 (SM61, SM64, SM67, SM69, SM72), closed (SM66), approved (SM68), a parent order (SM65), its master plan T7SM-1 (SM71, SM73), and
+    ' the order T7SO-1 that a note delivers (SM63). SM11's screen and SM64 print with a filter set: the customer.
     <Theory>
+    <InlineData("SM11", "T7SI-1")>
+    <InlineData("SM12", "T7SI-1")>
+    <InlineData("SM13", Item)>
+    <InlineData("SM15", "T7ST-1")>
+    <InlineData("SM21", "T7SI-1")>
+    <InlineData("SM22", Item)>
+    <InlineData("SM43", "T7SI-1")>
+    <InlineData("SM46", Staff)>
+    <InlineData("SM57", Customer)>
+    <InlineData("SM58", Customer)>
+    <InlineData("SM81", "T7SI-1")>
     <InlineData("SM14", "T7SI-1")>
+    <InlineData("SM41", Customer)>
     <InlineData("SM42", "T7SI-1")>
     <InlineData("SM59", Customer)>
+    <InlineData("SM61", "T7SX-1")>
+    <InlineData("SM63", "T7SO-1")>
+    <InlineData("SM64", "T7SX-1")>
+    <InlineData("SM65", "T7SX-1")>
     <InlineData("SM66", "T7SX-1")>
+    <InlineData("SM67", "T7SX-1")>
     <InlineData("SM68", "T7SX-1")>
+    <InlineData("SM69", "T7SX-1")>
     <InlineData("SM71", "T7SM-1")>
     <InlineData("SM72", "T7SX-1")>
+    <InlineData("SM73", "T7SM-1")>
     Public Sub Report_PrintPreviewsTheReportsRows(code As String, expected As String)
-        If expected.StartsWith("T7SI") OrElse expected = Customer Then
+        If {"T7SI-1", "T7ST-1", Item, Customer, Staff}.Contains(expected) Then
             Clear()
             Stage("T7SP", Item, 4D, 100D)
-            SaveNote("T7SP", "")
+            Dim id = SaveNote("T7SP", "")
+            If code = "SM15" Then Stage("T7SR", Item, 1D, 100D) : SaveNote("T7SR", "", "ST")
+            If code = "SM46" Then Exec("REPLACE INTO SM_tblDeliveryCom (RowID, MRowID, ReceiverID, ItemID, QtyUM1, PerCom, BaseAmt, ComAmt) VALUES ('T7SC', '" & id & "', '" & Staff & "', '" & Item & "', 4, 5, 400, 20)")
+        ElseIf expected = "T7SO-1" Then
+            OrderSixDelivered()
+            Exec("UPDATE SM_tblOrder SET OrderDate = CURDATE() WHERE MRowID = 'T7SO'")
         Else
             OrderInProduction()
             Exec("DELETE FROM SM_tblMasterItem WHERE RowID = 'T7SMI'")
@@ -708,11 +734,13 @@ Public Class SMTests
             Exec("INSERT INTO SM_tblMaster (MRowID, MasterID, MasterDate, BranchID) VALUES ('T7SM', 'T7SM-1', CURDATE(), '" & JS_BranchID & "')")
             Exec("INSERT INTO SM_tblMasterItem (RowID, MRowID, SOMRowID, SODRowID, QtyUM1) VALUES ('T7SMI', 'T7SM', 'T7SX', 'T7SXL', 10)")
             If code = "SM66" Then Exec("UPDATE SM_tblOrder SET iClosed = 1 WHERE MRowID = 'T7SX'")
+            If code = "SM65" Then Exec("UPDATE SM_tblOrder SET IsParent = 1 WHERE MRowID = 'T7SX'")
             If code = "SM68" Then Proc("AP_spApprovedLog_Save", "TransID", "SO", "MRowID", "T7SX", "BranchID", JS_BranchID, "iAppSave", 1, "TaskText", "T7 duyệt", "AssignTo", "", "CreatorID", JS_LoginID)
         End If
         Dim screen = Session.Open(code)
         Dim period = screen.Controls.Find("AP_PeriodDate1", True).OfType(Of Welvotro.AP.AP_ucPeriodDate).SingleOrDefault()
         If period IsNot Nothing Then period.Date1 = Today : period.Date2 = Today
+        If TypeOf screen Is Welvotro.SM.SM_rpt11Journal OrElse code = "SM64" Then Session.Find(Of Welvotro.AP.AP_ucPrintListed)(screen, "AP_ObjListed1").Text = Customer
         Session.Press(screen, "btnPrint")
         Dim preview = screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single()
         Dim cells As New List(Of String)
