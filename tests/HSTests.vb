@@ -295,17 +295,38 @@ Public Class HSTests
         Assert.Equal(expected, Cells(Session.Find(Of GridView)(screen, "dgbGrid"), column))
     End Sub
 
-    ' The reports' prints (their first option, by employee): Print opens the templates of the code and previews the results, HST2's
-    ' 500,000 of product pay among them.
+    ' The reports' prints (their first option, by employee; HS37's and HS42's the pay slips through a bank): Print opens the templates
+    ' of the code and previews the period's results, slips, allowances, goods, bonus and loans, HST2's 500,000 of product pay among them.
     <Theory>
+    <InlineData("HS31", "HST1", "6,000,000")>
     <InlineData("HS32", "HST1", "6,000,000")>
+    <InlineData("HS33", "HST2", "3,500,000")>
     <InlineData("HS34", "HST2", "500,000")>
     <InlineData("HS35", "HST2", "3,500,000")>
+    <InlineData("HS36", "HST1", "9,500,000")>
+    <InlineData("HS37", "HST1", "3,000,000")>
+    <InlineData("HS40", "HST1", "5,000,000")>
+    <InlineData("HS41", "HST2", "250,000")>
+    <InlineData("HS42", "HST1", "3,000,000")>
+    <InlineData("HS69", "HST1", "12,000,000")>
+    <InlineData("HS81", "HST2", "120,000")>
+    <InlineData("HS82", "HST1", "1,800,000")>
     <InlineData("HS87", "HST1", "10,650,000")>
+    <InlineData("HS88", "HST2", "500,000")>
     <InlineData("HS89", "HST1", "9,500,000")>
     Public Sub SalaryReports_PrintTheResults(code As String, emp As String, amount As String)
         Results()
         Exec("UPDATE HS_tblSalary SET SalaryAmt1 = 3500000, SalaryAmt2 = 500000 WHERE EmpRowID = 'HST2'")
+        Dim p = "'" & JS_PeriodID & "'"
+        Exec("INSERT INTO HS_tblPayment (MRowID, BranchID, PeriodID, BankObjID) VALUES ('HSTP', 'CN01', " & p & ", 'B')")
+        Exec("INSERT INTO HS_tblPaymentDetail (MRowID, EmpRowID, Amount) VALUES ('HSTP', 'HST1', 3000000)")
+        Exec("INSERT INTO HS_tblAllowance (MRowID, BranchID, PeriodID, AllowanceID) VALUES ('HSTA', 'CN01', " & p & ", 'HSTK')")
+        Exec("INSERT INTO HS_tblAllowanceDetail (MRowID, EmpRowID, Amount) VALUES ('HSTA', 'HST2', 250000)")
+        Exec("INSERT INTO HS_tblAllowanceGift (MRowID, EmpRowID, GiftName, GiftQty, GiftPrice, GiftAmt) VALUES ('HSTA', 'HST2', 'Gạo', 6, 20000, 120000)")
+        Exec("INSERT INTO HS_tblBonusYear (MRowID, BranchID, YearID, BonusRate) VALUES ('HSTB', 'CN01', '" & JS_CurrentDate.Year & "', 100)")
+        Exec("INSERT INTO HS_tblBonusYearDetail (MRowID, EmpRowID, SalaryAmt, BonusAmt) VALUES ('HSTB', 'HST1', 12000000, 1000000)")
+        Exec("INSERT INTO HS_tblLoan (MRowID, BranchID, PeriodID) VALUES ('HSTL', 'CN01', " & p & ")")
+        Exec("INSERT INTO HS_tblLoanDetail (MRowID, EmpRowID, LoanAmt, PayAmt) VALUES ('HSTL', 'HST1', 2000000, 200000)")
         Dim screen = Session.Open(code)
         Session.Press(screen, "btnPrint")
         Dim texts As New List(Of String)
