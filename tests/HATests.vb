@@ -61,6 +61,16 @@ Public Class HATests
         Exec("INSERT INTO HT_tblMachineWork (EmpRowID, WorkDate, ShiftID, WorkHour, LateMin) SELECT 'HAT1', " & day & ", 'HATW', 7.5, 30")
     End Sub
 
+    ' Staff() and Allowances(), HAT1's bank account, and the period's batches: HAT1 5,000,000 (4,000,000 the period before), HAT2 7,000,000.
+    Private Shared Sub Batches()
+        Staff()
+        Allowances()
+        Exec("INSERT INTO HA_tblPayment (MRowID, BranchID, PeriodID) SELECT 'HATQ', 'CN01', MAX(p.PeriodID) FROM AD_tblPeriodList p WHERE p.PeriodID < '" & JS_PeriodID & "'")
+        Exec("INSERT INTO HA_tblPayment (MRowID, BranchID, PeriodID) VALUES ('HATP', 'CN01', '" & JS_PeriodID & "')")
+        Exec("INSERT INTO HA_tblPaymentDetail (MRowID, EmpRowID, PayAmt) VALUES ('HATQ', 'HAT1', 4000000), ('HATP', 'HAT1', 5000000), ('HATP', 'HAT2', 7000000)")
+        Exec("INSERT INTO HR_tblEmpBank (RowID, EmpRowID, BankObjID, AcctNo, Date1) VALUES ('HAT1', 'HAT1', 'HATB', '0011', '2025-01-01')")
+    End Sub
+
     Private Shared Sub OnDialog(Of T As Form)(work As Action(Of T), open As Action)
         Dim failed As Exception = Nothing
         Dim timer As New Timer With {.Interval = 100}
@@ -265,12 +275,7 @@ Public Class HATests
     <InlineData("HA76", "DiffAmt", "HAT1=1000000 HAT2=7000000")>
     <InlineData("HA64", "AllowanceAmt", "HAT1=200000 HAT1=999 HAT3=150000")>
     Public Sub SalaryReports_ShowThePeriodsResults(code As String, column As String, expected As String)
-        Staff()
-        Allowances()
-        Exec("INSERT INTO HA_tblPayment (MRowID, BranchID, PeriodID) SELECT 'HATQ', 'CN01', MAX(p.PeriodID) FROM AD_tblPeriodList p WHERE p.PeriodID < '" & JS_PeriodID & "'")
-        Exec("INSERT INTO HA_tblPayment (MRowID, BranchID, PeriodID) VALUES ('HATP', 'CN01', '" & JS_PeriodID & "')")
-        Exec("INSERT INTO HA_tblPaymentDetail (MRowID, EmpRowID, PayAmt) VALUES ('HATQ', 'HAT1', 4000000), ('HATP', 'HAT1', 5000000), ('HATP', 'HAT2', 7000000)")
-        Exec("INSERT INTO HR_tblEmpBank (RowID, EmpRowID, BankObjID, AcctNo, Date1) VALUES ('HAT1', 'HAT1', 'HATB', '0011', '2025-01-01')")
+        Batches()
         Dim screen = Session.Open(code)
         Session.Press(screen, "btnGrid")
         Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
@@ -316,16 +321,35 @@ Public Class HATests
         Assert.Equal(expected, String.Join(" ", rows.Select(Function(i) grid.GetRowCellValue(i, "EmpID") & "=" & CDec(grid.GetRowCellValue(i, column)).ToString("0.##"))))
     End Sub
 
-    ' HA51's print, as its screen runs under HT61: the detailed lines (option 1, HT61.1) and the totals an employee (option 2, HT61.2)
-    ' preview HAT1's 8 hours on shift HATW, one day worked.
+    ' Each report's print previews its rows through its template (ReportID = the code and its print option, HA51's under HT61, HA52's
+    ' and HA75's the code alone): HAT1's scans and clocked day (HA41, HA58), his time sheet (HA51's lines, option 1, and totals, option 2;
+    ' HA52), his salary result, 4,000,000 by time and 1,000,000 by product (HA61-HA63, HA71, HA72, HA75), the allowances (HA64), the
+    ' tax (HA65), the transfer and cash lists (HA73, HA74), the leaver's pay (HA77) and the change against the period before (HA76).
     <Theory>
-    <InlineData(1, "FRHT61101", "HATW 8 0 0 0 0 1 0")>
-    <InlineData(2, "FRHT61201", "HAT1 Nhân viên 1  8 0 0 0 0 0 1 0")>
-    Public Sub TimeSheet_PrintsTheLinesOrTheTotals(opt As Byte, template As String, expected As String)
-        Staff()
+    <InlineData("HA51", 1, "FRHT61101", "HATW 8 0 0 0 0 1 0")>
+    <InlineData("HA51", 2, "FRHT61201", "HAT1 Nhân viên 1  8 0 0 0 0 0 1 0")>
+    <InlineData("HA41", 1, "FRHA41101", "16:00 HATW 7.5")>
+    <InlineData("HA52", 1, "FRHA5201", "HAT1 Nhân viên 1  1 0 1")>
+    <InlineData("HA58", 1, "FRHA58101", "HATW   8 7.5 -0.5 30 0")>
+    <InlineData("HA61", 1, "FRHA61101", "HAT1 Nhân viên 1  8 0 0 0 4,000,000 0 0 4,000,000")>
+    <InlineData("HA62", 1, "FRHA62101", "HAT1 Nhân viên 1  0 0 1,000,000 0 0 0 1,000,000 1,000,000")>
+    <InlineData("HA63", 1, "FRHA63101", "HAT1 Nhân viên 1  4,000,000 0 4,000,000 1,000,000 0 1,000,000 5,000,000")>
+    <InlineData("HA64", 1, "FRHA64101", "HATA Phụ cấp thử 200,000 200,000")>
+    <InlineData("HA65", 1, "FRHA65101", "HAT1 Nhân viên 1   0 0 0 120,000 5,000,000")>
+    <InlineData("HA71", 1, "FRHA71101", "HAT1 Nhân viên 1  1 5,000,000 300,000 0 0 0 120,000 0 5,000,000")>
+    <InlineData("HA72", 1, "FRHA72101", "HAT1 Nhân viên 1  1 5,000,000 300,000 0 0 0 120,000 0 5,000,000")>
+    <InlineData("HA75", 1, "FRHA7501", "HAT1 Nhân viên 1  0 1 5,000,000 300,000 0 0 120,000 0 5,000,000")>
+    <InlineData("HA73", 1, "FRHA73101", "HAT1 Nhân viên 1  0011  Ngân hàng thử 5,000,000")>
+    <InlineData("HA74", 1, "FRHA74101", "HAT2 Nhân viên 2  7,000,000")>
+    <InlineData("HA77", 1, "FRHA77101", "Q1 5,000,000 0")>
+    <InlineData("HA76", 1, "FRHA76101", "5,000,000 1,000,000 HAT2 Nhân viên 2")>
+    Public Sub Prints_PreviewTheReportsRows(code As String, opt As Byte, template As String, expected As String)
+        Batches()
         TimeRows()
-        Dim screen = Session.Open("HA51")
-        Session.Find(Of Welvotro.AP.AP_Option2Chk)(screen, "AP_Option2Chk1").ValueGrp = opt
+        Exec("UPDATE HS_tblSalary SET WorkDayO = 1, SalaryAmt1 = 4000000, SalaryAmt2 = 1000000, SalaryAmt = 5000000 WHERE EmpRowID = 'HAT1'")
+        Exec("INSERT INTO HR_tblEmpQuit (RowID, EmpRowID, QuitID, Date1) SELECT 'HAT1', 'HAT1', 'Q1', p.Date1 + INTERVAL 9 DAY FROM AD_tblPeriodList p WHERE p.PeriodID = '" & JS_PeriodID & "'")
+        Dim screen = Session.Open(code)
+        If code = "HA51" Then Session.Find(Of Welvotro.AP.AP_Option2Chk)(screen, "AP_Option2Chk1").ValueGrp = opt
         Session.Press(screen, "btnPrint")
         Dim preview = screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Last()
         Dim texts As New List(Of String)
