@@ -324,7 +324,8 @@ Public Class HATests
     ' Each report's print previews its rows through its template (ReportID = the code and its print option, HA51's under HT61, HA52's
     ' and HA75's the code alone): HAT1's scans and clocked day (HA41, HA58), his time sheet (HA51's lines, option 1, and totals, option 2;
     ' HA52), his salary result, 4,000,000 by time and 1,000,000 by product (HA61-HA63, HA71, HA72, HA75), the allowances (HA64), the
-    ' tax (HA65), the transfer and cash lists (HA73, HA74), the leaver's pay (HA77) and the change against the period before (HA76).
+    ' tax (HA65), the transfer and cash lists (HA73, HA74), the leaver's pay (HA77) and the change against the period before (HA76);
+    ' option 2 sums an employee's rows (HA41, HA58, HA61-HA64: two scans, 7.5 hours; two allowances, 200,999).
     <Theory>
     <InlineData("HA51", 1, "FRHT61101", "HATW 8 0 0 0 0 1 0")>
     <InlineData("HA51", 2, "FRHT61201", "HAT1 Nhân viên 1  8 0 0 0 0 0 1 0")>
@@ -343,13 +344,23 @@ Public Class HATests
     <InlineData("HA74", 1, "FRHA74101", "HAT2 Nhân viên 2  7,000,000")>
     <InlineData("HA77", 1, "FRHA77101", "Q1 5,000,000 0")>
     <InlineData("HA76", 1, "FRHA76101", "5,000,000 1,000,000 HAT2 Nhân viên 2")>
+    <InlineData("HA41", 2, "FRHA41201", "HAT1 Nhân viên 1  2 7.5")>
+    <InlineData("HA58", 2, "FRHA58201", "HAT1 Nhân viên 1  1 8 7.5 -0.5 30 0")>
+    <InlineData("HA61", 2, "FRHA61201", "HAT1 Nhân viên 1  8 0 0 0 4,000,000 0 0 4,000,000")>
+    <InlineData("HA62", 2, "FRHA62201", "HAT1 Nhân viên 1  0 0 1,000,000 0 0 0 1,000,000 1,000,000")>
+    <InlineData("HA63", 2, "FRHA63201", "HAT1 Nhân viên 1  4,000,000 0 4,000,000 1,000,000 0 1,000,000 5,000,000")>
+    <InlineData("HA64", 2, "FRHA64201", "HAT1 Nhân viên 1  200,999 200,999")>
     Public Sub Prints_PreviewTheReportsRows(code As String, opt As Byte, template As String, expected As String)
         Batches()
         TimeRows()
         Exec("UPDATE HS_tblSalary SET WorkDayO = 1, SalaryAmt1 = 4000000, SalaryAmt2 = 1000000, SalaryAmt = 5000000 WHERE EmpRowID = 'HAT1'")
         Exec("INSERT INTO HR_tblEmpQuit (RowID, EmpRowID, QuitID, Date1) SELECT 'HAT1', 'HAT1', 'Q1', p.Date1 + INTERVAL 9 DAY FROM AD_tblPeriodList p WHERE p.PeriodID = '" & JS_PeriodID & "'")
         Dim screen = Session.Open(code)
-        If code = "HA51" Then Session.Find(Of Welvotro.AP.AP_Option2Chk)(screen, "AP_Option2Chk1").ValueGrp = opt
+        If screen.Controls.Find("AP_Option2Chk1", True).Length > 0 Then
+            Session.Find(Of Welvotro.AP.AP_Option2Chk)(screen, "AP_Option2Chk1").ValueGrp = opt
+        ElseIf opt = 2 Then
+            Session.Find(Of Welvotro.AP.AP_Option2)(screen, "AP_Option21").Value = opt
+        End If
         Session.Press(screen, "btnPrint")
         Dim preview = screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Last()
         Dim texts As New List(Of String)
