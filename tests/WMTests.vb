@@ -103,8 +103,12 @@ Public Class WMTests
         Assert.Equal("Vải thử 7 14", items.GetRowCellValue(0, "ItemName1") & " " & CDec(items.GetRowCellValue(0, "CostUM1")).ToString("0.##") & " " &
                      CDec(items.GetRowCellValue(0, "CostUM2")).ToString("0.##"))
         Session.Press(reopened, "btnPrint")
+        Assert.Contains("Vải thử", Printed())
+    End Sub
+
+    ' The lines that the last print preview (FR_frmMaster) shows, as one text.
+    Private Shared Function Printed() As String
         Application.DoEvents()
-        Dim preview = Application.OpenForms.OfType(Of Welvotro.FR.FR_frmMaster).Last()
         Dim texts As New List(Of String)
         Dim walk As Action(Of Control) = Sub(c)
                                              If TypeOf c Is DataGridView Then texts.AddRange(CType(c, DataGridView).Rows.Cast(Of DataGridViewRow).SelectMany(Function(r) r.Cells.Cast(Of DataGridViewCell).Select(Function(x) CStr(If(x.FormattedValue, "")))))
@@ -113,9 +117,9 @@ Public Class WMTests
                                                  walk(child)
                                              Next
                                          End Sub
-        walk(preview)
-        Assert.Contains("Vải thử", String.Join(" ", texts))
-    End Sub
+        walk(Application.OpenForms.OfType(Of Welvotro.FR.FR_frmMaster).Last())
+        Return String.Join(" ", texts)
+    End Function
 
     <Fact>
     Public Sub NormCost_AMaterialWithoutItsPriceIsRefused()
@@ -185,25 +189,35 @@ Public Class WMTests
     End Sub
 
     ' The reports' grids on an order of 10 products whose norm takes 22 m of material and 10 m of thread, and an invoice of 4 of
-    ' them (plus 1 more) that took 8.8 m of material and all the thread: each report's row of the key, in its column ("" none).
+    ' them (plus 1 more) that took 8.8 m of material and all the thread: each report's row of the key, in its column ("" none), by
+    ' the option (2: the order alone); its print previews the same rows.
     <Theory>
     <InlineData("WM11", "ItemID", Material, "QtyUM1B", "13.2")>
     <InlineData("WM13", "ItemID", Material, "QtyOut", "8.8")>
     <InlineData("WM14", "ItemID", Material, "QtyUM1", "8.8")>
     <InlineData("WM15", "ProductID", Product, "CostAmt", "74")>
     <InlineData("WM17", "ItemID", Material, "CostAmt", "44")>
+    <InlineData("WM17", "ItemID", Material, "CostAmt", "110", 2)>
     <InlineData("WM18", "ItemID", Material, "QtyUM1I", "8.8")>
+    <InlineData("WM18", "ItemID", Material, "QtyUM1O", "22", 2)>
     <InlineData("WM19", "ItemID", Material, "QtyUM1D", "-13.2")>
+    <InlineData("WM19", "ItemID", Material, "QtyUM1D", "-13.2", 2)>
     <InlineData("WM19", "ItemID", "T9WN", "QtyUM1D", "")>
-    Public Sub Reports_GridShowsTheNormsOfTheOrdersAndInvoices(code As String, keyColumn As String, key As String, column As String, expected As String)
+    Public Sub Reports_GridShowsTheNormsOfTheOrdersAndInvoicesAndPrintsThem(code As String, keyColumn As String, key As String, column As String, expected As String, Optional opt As Byte = 1)
         Clear()
         Invoice()
         Exec("INSERT INTO WM_tblNormSO (SOMRowID, SODRowID, ItemID, QtyUM1, CostUM1, CostAmt, Remark1) VALUES ('" & Order & "', 'T9WOD', '" & Material & "', 22, 5, 110, '" & Product & "'), ('" & Order & "', 'T9WOD', 'T9WN', 10, 3, 30, '" & Product & "')")
         Exec("INSERT INTO WM_tblNormSI (SIMRowID, SOMRowID, SODRowID, ItemID, QtyUM1, CostUM1, CostAmt, Remark1) VALUES ('T9WS', '" & Order & "', 'T9WOD', '" & Material & "', 8.8, 5, 44, '" & Product & "'), ('T9WS', '" & Order & "', 'T9WOD', 'T9WN', 10, 3, 30, '" & Product & "')")
         Dim screen = Session.Open(code)
+        If opt = 2 Then
+            Session.Find(Of Welvotro.AP.AP_Option2)(screen, "AP_Option21").Value = opt
+            Session.Enter(Session.Find(Of Control)(screen, "AP_SOListed1"), "txtID", "T9WO-1")
+        End If
         Session.Press(screen, "btnGrid")
         Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
         Dim rows = Enumerable.Range(0, grid.RowCount).Where(Function(i) CStr(grid.GetRowCellValue(i, keyColumn)) = key)
         Assert.Equal(expected, String.Join(" ", rows.Select(Function(i) CDec(grid.GetRowCellValue(i, column)).ToString("0.##"))))
+        Session.Press(screen, "btnPrint")
+        Assert.Equal(expected <> "", Printed().Contains(key))
     End Sub
 End Class
