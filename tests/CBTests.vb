@@ -247,15 +247,22 @@ Public Class CBTests
     End Sub
 
     ' Each report prints its rows through its template into the preview (FR_frmMaster): a receipt of 500 taking over a collection
-    ' request of 800, and a payment request of 900 not yet paid.
+    ' request of 800, a payment of 200, and a payment request of 900 not yet paid.
     <Theory>
     <InlineData("CB01", "T9B-R1", "500")>
+    <InlineData("CB02", "T9B-P1", "200")>
+    <InlineData("CB03", "T9B-R1", "500 0")>
+    <InlineData("CB04", "T9BP", "0 200")>
+    <InlineData("CB05", "T9B-R1", "500 0")>
+    <InlineData("CB11", "T9B-R1", "500 0 300")>
+    <InlineData("CB19", Cash, "0 500 200 300")>
+    <InlineData("CB59", "T9BR", "500 0 500")>
     <InlineData("CB81", "T9B-Q1", "900 0 900")>
     <InlineData("CB82", "T9B-Q4", "800 500 300")>
     Public Sub Report_PrintsItsRowsIntoThePreview(code As String, key As String, amounts As String)
         Clear()
         Request("T9BQ1", "DP", 0, 900D) : Request("T9BQ4", "DR", 0, 800D)
-        Voucher("T9BR1", "CR", 0, 500D, "T9BQ4")
+        Voucher("T9BR1", "CR", 0, 500D, "T9BQ4") : Voucher("T9BP1", "CP", 0, 200D)
         Dim screen = Session.Open(code)
         Session.Find(Of AP_PrintListed)(screen, "AP_ObjectListed1").Text = Obj
         Session.Press(screen, "btnPrint")
