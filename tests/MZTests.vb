@@ -32,6 +32,7 @@ Public Class MZTests
         Exec("DELETE FROM MZ_tblUnfinishedF WHERE FItemID = '" & Product & "'")
         Exec("DELETE FROM MZ_tblUnfinishedR WHERE ItemID = '" & Product & "'")
         Exec("DELETE FROM MZ_tblRealCost WHERE ItemID = '" & Product & "'")
+        Exec("DELETE FROM MZ_tblNormCost WHERE ItemID = '" & Product & "'")
         JS_dtItem = Nothing
     End Sub
 
@@ -251,8 +252,15 @@ Public Class MZTests
     End Sub
 
     ' Each report's Print previews its template (ReportID the menu code, or code.1 by the default option) over the rows its procedure
-    ' wrote for 2026/07: MZ51's costs, with 600 of J9Z's materials in the journal and 7 units of T9ZP received from J9Z (T9ZPN-1).
+    ' wrote for 2026/07: MZ51's costs, a norm of 500, 200, 100 for the 10 units, with 600 of J9Z's materials in the journal, 7 units
+    ' of T9ZP received from J9Z (T9ZPN-1) and 3 m of T9ZM issued to it.
     <Theory>
+    <InlineData("MZ51", "T9ZP Áo thử 50 620 290 100 60")>
+    <InlineData("MZ53", "T9ZP Áo thử CAI 10 80 100 20 25 800")>
+    <InlineData("MZ57", "T9ZM Vải thử M 3 90")>
+    <InlineData("MZ59", "T9ZP Áo thử 2026/07 CAI 100")>
+    <InlineData("MZ61", "T9ZP Áo thử 500 200 100 CAI 80")>
+    <InlineData("MZ62", "T9ZP 621 Nguyên vật liệu trực tiếp CAI 10 500")>
     <InlineData("MZ52", "Nguyên vật liệu trực tiếp 40 620 60 600")>
     <InlineData("MZ54", "CAI 2 11 10 3 50")>
     <InlineData("MZ56", "Nguyên vật liệu trực tiếp T9ZP Áo thử 10 600")>
@@ -260,11 +268,15 @@ Public Class MZTests
     <InlineData("MZ72", "Nguyên vật liệu trực tiếp 40 620 60 600")>
     Public Sub Reports_PrintTheRowsTheyReport(code As String, shown As String)
         Costs()
+        Exec("INSERT INTO MZ_tblNormCost (Date1, Date2, JobID, ItemID, QtyUM1, CostAmt1, CostAmt2, CostAmt7) VALUES ('2026-07-01', '2026-07-31', 'J9Z', '" & Product & "', 10, 500, 200, 100)")
+        Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1, UMID1) VALUES ('T9ZM', 'Vải thử', 'M')")
         Exec("REPLACE INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, TransID) VALUES ('T9ZP7', '', '2026-07-05', 'GA'), ('T9ZP8', 'T9ZPN-1', '2026-07-20', 'II')")
         Exec("REPLACE INTO GA_tblEntryDetail (RowID, MRowID, AccountID, Debit, JobID) VALUES ('T9ZP71', 'T9ZP7', '6211', 600, 'J9Z')")
-        Exec("REPLACE INTO IM_tblEntryItem (RowID, MRowID, ItemID, JobID, QtyUM1, CostAmt, IsInput) VALUES ('T9ZP81', 'T9ZP8', '" & Product & "', 'J9Z', 7, 700, 1)")
+        Exec("REPLACE INTO IM_tblEntryItem (RowID, MRowID, ItemID, JobID, QtyUM1, CostAmt, IsInput) VALUES ('T9ZP81', 'T9ZP8', '" & Product & "', 'J9Z', 7, 700, 1), ('T9ZP82', 'T9ZP8', 'T9ZM', 'J9Z', 3, 90, 0)")
         Dim screen = Session.Open(code)
-        CallByName(Session.Find(Of Object)(screen, "AP_PeriodDate1"), "PeriodID", CallType.Let, "2026/07")
+        For Each period In If(code = "MZ59", {"AP_PeriodList1 PeriodID1", "AP_PeriodList1 PeriodID2"}, {"AP_PeriodDate1 PeriodID"})
+            CallByName(Session.Find(Of Object)(screen, period.Split(" "c)(0)), period.Split(" "c)(1), CallType.Let, "2026/07")
+        Next
         Session.Press(screen, "btnPrint")
         Dim preview = screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Last()
         Dim texts As New List(Of String)
