@@ -309,26 +309,32 @@ Public Class PMTests
         Assert.Equal(expected, CDec(rows.GetRowCellValue(row, field)).ToString("0.##"))
     End Sub
 
-    ' A report's Print previews its rows through its template (FR_tblFastReport, ReportID = menu code): for today, the receipt and return
-    ' of the vendor, and its order (with a line of a service), parent order, request, price comparison and price list.
+    ' A report's Print previews its rows through its template (FR_tblFastReport, ReportID = menu code): for today, the receipt (against
+    ' the order's line) and return of the vendor, and its order (with a line of a service), parent order, request, price comparison and
+    ' price list.
     <Theory>
     <InlineData("PM11", "Nhà cung cấp thử")>
     <InlineData("PM12", "Hàng nhập thử")>
     <InlineData("PM13", "Hàng nhập thử")>
     <InlineData("PM15", "Hàng nhập thử")>
+    <InlineData("PM21", "Hàng nhập thử")>
     <InlineData("PM22", "Hàng nhập thử")>
+    <InlineData("PM29", "Hàng nhập thử")>
+    <InlineData("PM56", "Nhà cung cấp thử")>
     <InlineData("PM59", "Hàng nhập thử")>
     <InlineData("PM61", "T9PPR")>
     <InlineData("PM62", "T9PPC")>
     <InlineData("PM63", "T9PPO")>
     <InlineData("PM69", "T9PPP")>
     <InlineData("PM81", "T9PPO")>
+    <InlineData("PM83", "T9PPO")>
+    <InlineData("PM84", "T9PPO")>
     <InlineData("PM85", "T9PPM")>
     <InlineData("PM86", "Dịch vụ mua thử")>
     <InlineData("PM89", "Nhà cung cấp thử")>
     Public Sub ReportPrint_PreviewsTheReportsRows(code As String, expected As String)
         Clear()
-        SavedDoc("PI", 5D, 20000D)
+        SavedDoc("PI", 5D, 20000D, "T9PPOD")
         SavedDoc("PT", 2D, 20000D)
         Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1, UMID, UMID1, Factor, Factor1, Factor3, iItem) VALUES ('T9PMS', 'Dịch vụ mua thử', 'KG', 'KG', 1, 1, 1, 0)")
         Exec("DELETE FROM PM_tblOrderItem WHERE MRowID IN ('T9PPO', 'T9PPM')")
