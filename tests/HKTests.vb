@@ -192,4 +192,33 @@ Public Class HKTests
         screen = open()
         Assert.Equal({"HKT1 7", "HKT2 9"}, Session.Find(Of HK.HK_clsCollect)(screen, "List").ListData.Rows.Cast(Of DataRow).Select(Function(r) r("ObjID") & " " & CInt(r("ValueX"))).OrderBy(Function(x) x).ToArray())
     End Sub
+
+    ' The reports' prints: a rating of the period (HKT1 80 + 45), an advance sheet (HKT1 400 all advanced) and a plain one (HKT2 900 to
+    ' salary); each report, printed from the menu, previews its template's rows.
+    <Theory>
+    <InlineData("HK21", "HKT1 Nhân viên 1 80 45 125")>
+    <InlineData("HK51", "HKT1 Nhân viên 1 400 400")>
+    <InlineData("HK52", "HKP 80 45 0")>
+    <InlineData("HK53", "HKT2 Nhân viên 2 0 0 900 900 0")>
+    <InlineData("HK58", "HKT2 Nhân viên 2 900 900 0")>
+    Public Sub Report_PrintsThePeriodsRowsIntoThePreview(code As String, shown As String)
+        Exec("DELETE FROM HK_tblRatingDetail") : Exec("DELETE FROM HK_tblRating") : Exec("DELETE FROM HK_tblBonusDetail") : Exec("DELETE FROM HK_tblBonus")
+        Rows()
+        Dim p = "'" & JS_PeriodID & "'"
+        Exec("INSERT INTO HK_tblRating (MRowID, DepartID, Periodic, PeriodID, Date1, Date2) SELECT 'HKTR', 'HKD', 'M', PeriodID, Date1, Date2 FROM AD_tblPeriodList WHERE PeriodID = " & p)
+        Exec("INSERT INTO HK_tblRatingDetail (MRowID, EmpRowID, ScoreG1, ScoreG2) VALUES ('HKTR', 'HKT1', 80, 45)")
+        Exec("INSERT INTO HK_tblBonus (MRowID, DepartID, PeriodID1, PeriodID2, IsAdv) VALUES ('HKTA', 'HKD', " & p & ", " & p & ", 1), ('HKTB', 'HKD', " & p & ", " & p & ", 0)")
+        Exec("INSERT INTO HK_tblBonusDetail (MRowID, EmpRowID, BonusAmt, AdvanceBonus, SalaryBonus) VALUES ('HKTA', 'HKT1', 400, 400, 0), ('HKTB', 'HKT2', 900, 0, 900)")
+        Dim screen = Session.Open(code)
+        Session.Press(screen, "btnPrint")
+        Dim texts As New List(Of String)
+        Dim walk As Action(Of Control) = Sub(c)
+                                             If TypeOf c Is DataGridView Then texts.AddRange(CType(c, DataGridView).Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join(" ", r.Cells.Cast(Of DataGridViewCell).Select(Function(x) CStr(If(x.FormattedValue, ""))))))
+                                             For Each child As Control In c.Controls
+                                                 walk(child)
+                                             Next
+                                         End Sub
+        walk(screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Last())
+        Assert.Contains(texts, Function(t) t.Contains(shown))
+    End Sub
 End Class
