@@ -279,6 +279,31 @@ Public Class HSTests
              "', 'HST1', 5000000, 9000000, 9000000, 500000, 9500000, 2000000, 6000000), ('" & JS_PeriodID & "', 'HST2', 0, 4000000, 4000000, 0, 4000000, 0, 4000000)")
     End Sub
 
+    ' HS36's Pivot mails each employee his own slip as a PDF, through the company's account (the SMTP stand-in): HST1 at his office
+    ' address; HST2, with no address, gets none.
+    <Fact>
+    Public Sub SalaryCard_PivotMailsEachEmployeeHisSlip()
+        Results()
+        Exec("UPDATE HR_tblEmpList SET O_Email = 'hst1@example.com', P_Email = 'x@example.com' WHERE EmpRowID = 'HST1'")
+        Dim folder = IO.Path.Combine(IO.Path.GetTempPath(), "hs-" & Guid.NewGuid().ToString("N"))
+        Assert.True(New Welvotro.AP.AP_clsSender With {.AcctType = 8, .Address = "luong@example.com", .Host = "localhost", .Port = 2536, .IsSSL = False}.User_Save())
+        Dim exe = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(HSTests).Assembly.Location), "SmtpService.exe")
+        Using smtp = Process.Start(New ProcessStartInfo("mono", """" & exe & """ 2536 """ & folder & """") With {.UseShellExecute = False, .RedirectStandardOutput = True}),
+              answers = Session.Answer(DialogResult.OK)
+            smtp.StandardOutput.ReadLine()
+            Try
+                Session.Press(Session.Open("HS36"), "btnPivot")
+            Finally
+                smtp.Kill()
+            End Try
+        End Using
+        Dim eml = IO.File.ReadAllText(IO.Directory.GetFiles(folder).Single())
+        Assert.Contains("Delivered-To: hst1@example.com", eml)
+        Dim pdf = IO.File.ReadAllText(IO.Directory.GetFiles(IO.Path.GetTempPath(), "*_HST1.pdf").Single())
+        Assert.Contains("9500000", pdf.Replace(",", ""))
+        Assert.DoesNotContain("HST2", pdf)
+    End Sub
+
     ' The reports on the results and slips of the period: time pay (HS33), what was paid (HS37) and is owed (HS40), and the cost of
     ' pay with the company's insurance (HS87).
     <Theory>

@@ -113,7 +113,8 @@ DELIMITER ;
 DELIMITER //
 
 -- HA75/HS's pay slip: each employee's results of the period with the rates the calculation used, written as
--- z<OutputName>_HS_tmpSalaryCard3, which the pivot reads.
+-- z<OutputName>_HS_tmpSalaryCard3, which the pivot reads to mail each employee (EmpRowID) his slip: HS36's first template
+-- (MailRowID) as a PDF to his office e-mail, else his own (EmpEmail).
 CREATE PROCEDURE HS_rptSalaryCard(IN SessionID VARCHAR(20), IN PeriodID VARCHAR(10), IN DepartID VARCHAR(50), IN EmpID VARCHAR(20),
     IN IsAudit BOOLEAN, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN UserID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
@@ -124,7 +125,9 @@ BEGIN
     CREATE TEMPORARY TABLE HR_tmpOut AS
     SELECT e.BranchID3 AS BranchID, e.DepartID3 AS DepartID, e.DepartName, e.EmpID, e.EmpName, e.JobTitleName1, s.PeriodID,
            s.SalaryBasic, s.SalaryInsur, s.SalaryBonus, s.WorkDayO, s.WorkDayB, s.OffDay2, s.SalaryAmt1, s.SalaryAmt2, s.SalaryAmt,
-           s.Allowance, s.BonusAmt, s.IncomeAmt1, s.IncomeAmt2, s.InsurAmt, s.UnionAmt, s.AmountPIT, s.AdvanceAmt, s.RemainAmt
+           s.Allowance, s.BonusAmt, s.IncomeAmt1, s.IncomeAmt2, s.InsurAmt, s.UnionAmt, s.AmountPIT, s.AdvanceAmt, s.RemainAmt,
+           e.EmpRowID, IF(e.O_Email = '', e.P_Email, e.O_Email) AS EmpEmail,
+           IFNULL((SELECT MIN(f.MRowID) FROM FR_tblFastReport f WHERE f.ReportID = 'HS36'), '') AS MailRowID
       FROM HS_tblSalary s
       JOIN HR_tmpEmp e ON e.EmpRowID = s.EmpRowID
      WHERE s.PeriodID = PeriodID AND e.DepartID3 LIKE HR_fnLike(DepartID) AND e.EmpID LIKE HR_fnLike(EmpID)

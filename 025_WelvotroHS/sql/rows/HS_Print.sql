@@ -104,7 +104,8 @@ INSERT INTO FR_tblFastReportSQL (MRowID, DataID, SQLQuery, IsPivot) VALUES
 ('FRHS89101', 'DT1', 'SELECT * FROM [z@OutputName_HS_tmpAnalysisSala2] ORDER BY DepartID, EmpID', 1),
 ('FRHS89201', 'DT1', 'SELECT * FROM [z@OutputName_HS_tmpAnalysisSala2] ORDER BY DepartID', 1);
 -- The month's summary (HS31), time pay (HS33), pay slips (HS36), pay owed (HS40), other income (HS41), bonus (HS69), allowance goods (HS81),
--- loans (HS82) and product pay analysis (HS88), each over the table that its procedure writes (HS36's z<OutputName>_HS_tmpSalaryCard3);
+-- loans (HS82) and product pay analysis (HS88), each over the table that its procedure writes (HS36's z<OutputName>_HS_tmpSalaryCard3,
+-- the employees EntryID names: all from Print, one a mail from the pivot);
 -- HS36, HS40 and HS82 print under the menu code alone; option 2 sums the rows (HS88's: the department rows its procedure writes).
 INSERT INTO FR_tblFastReport (MRowID, ReportID, ReportName1, ReportName2, ReportTitle1, ReportTitle2, FolderName, FileName, FileSource, iRow) VALUES
 ('FRHS31101', 'HS31.1', N'Bảng lương tổng hợp tháng', 'HS31.1', N'BẢNG LƯƠNG TỔNG HỢP THÁNG', 'HS31.1', 'HS', 'HS31.1.frx', N'<?xml version="1.0" encoding="utf-8"?>
@@ -247,7 +248,7 @@ INSERT INTO FR_tblFastReportSQL (MRowID, DataID, SQLQuery, IsPivot) VALUES
 ('FRHS31201', 'DT1', 'SELECT DepartID, MAX(DepartName) AS DepartName, COUNT(*) AS iEmp, SUM(SalaryAmt) AS SalaryAmt, SUM(Allowance) AS Allowance, SUM(BonusAmt) AS BonusAmt, SUM(InsurAmt) AS InsurAmt, SUM(AmountPIT) AS AmountPIT, SUM(AdvanceAmt) AS AdvanceAmt, SUM(RemainAmt) AS RemainAmt FROM [z@OutputName_HS_tmpSalarySumM2] GROUP BY DepartID ORDER BY DepartID', 1),
 ('FRHS33101', 'DT1', 'SELECT * FROM [z@OutputName_HS_tmpSalaryTime2] ORDER BY DepartID, EmpID, PeriodID', 1),
 ('FRHS33201', 'DT1', 'SELECT DepartID, EmpID, MAX(EmpName) AS EmpName, MAX(DepartName) AS DepartName, SUM(WorkHour1S) AS WorkHour1S, SUM(OffHour2) AS OffHour2, SUM(SalaryAmt) AS SalaryAmt, SUM(SalaryPIT) AS SalaryPIT FROM [z@OutputName_HS_tmpSalaryTime2] GROUP BY DepartID, EmpID ORDER BY DepartID, EmpID', 1),
-('FRHS3601', 'DT1', 'SELECT * FROM [z@OutputName_HS_tmpSalaryCard3] ORDER BY DepartID, EmpID', 1),
+('FRHS3601', 'DT1', 'SELECT * FROM [z@OutputName_HS_tmpSalaryCard3] WHERE EmpRowID LIKE @EntryID ORDER BY DepartID, EmpID', 1),
 ('FRHS4001', 'DT1', 'SELECT * FROM [z@OutputName_HS_tmpSalaryDebt2] ORDER BY DepartID, EmpID', 1),
 ('FRHS41101', 'DT1', 'SELECT * FROM [z@OutputName_HS_tmpAllowanceA2] ORDER BY DepartID, EmpID, PeriodID, AllowanceID', 1),
 ('FRHS41201', 'DT1', 'SELECT DepartID, EmpID, AllowanceID, MAX(EmpName) AS EmpName, MAX(DepartName) AS DepartName, MAX(AllowanceName1) AS AllowanceName1, SUM(AllowanceAmt) AS AllowanceAmt, SUM(AllowancePIT) AS AllowancePIT FROM [z@OutputName_HS_tmpAllowanceA2] GROUP BY DepartID, EmpID, AllowanceID ORDER BY DepartID, EmpID, AllowanceID', 1),
