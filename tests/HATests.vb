@@ -325,7 +325,8 @@ Public Class HATests
     ' and HA75's the code alone): HAT1's scans and clocked day (HA41, HA58), his time sheet (HA51's lines, option 1, and totals, option 2;
     ' HA52), his salary result, 4,000,000 by time and 1,000,000 by product (HA61-HA63, HA71, HA72, HA75), the allowances (HA64), the
     ' tax (HA65), the transfer and cash lists (HA73, HA74), the leaver's pay (HA77) and the change against the period before (HA76);
-    ' option 2 sums an employee's rows (HA41, HA58, HA61-HA64: two scans, 7.5 hours; two allowances, 200,999).
+    ' option 2 sums an employee's rows (HA41, HA58, HA61-HA64: two scans, 7.5 hours; two allowances, 200,999); HA73's and HA74's
+    ' (Tạm ứng) list the advances HS's slip paid (HAT1 1,500,000, HAT2 2,500,000), not the net pay.
     <Theory>
     <InlineData("HA51", 1, "FRHT61101", "HATW 8 0 0 0 0 1 0")>
     <InlineData("HA51", 2, "FRHT61201", "HAT1 Nhân viên 1  8 0 0 0 0 0 1 0")>
@@ -350,11 +351,16 @@ Public Class HATests
     <InlineData("HA62", 2, "FRHA62201", "HAT1 Nhân viên 1  0 0 1,000,000 0 0 0 1,000,000 1,000,000")>
     <InlineData("HA63", 2, "FRHA63201", "HAT1 Nhân viên 1  4,000,000 0 4,000,000 1,000,000 0 1,000,000 5,000,000")>
     <InlineData("HA64", 2, "FRHA64201", "HAT1 Nhân viên 1  200,999 200,999")>
+    <InlineData("HA73", 2, "FRHA73201", "HAT1 Nhân viên 1  0011  Ngân hàng thử 1,500,000")>
+    <InlineData("HA74", 2, "FRHA74201", "HAT2 Nhân viên 2  2,500,000")>
     Public Sub Prints_PreviewTheReportsRows(code As String, opt As Byte, template As String, expected As String)
         Batches()
         TimeRows()
         Exec("UPDATE HS_tblSalary SET WorkDayO = 1, SalaryAmt1 = 4000000, SalaryAmt2 = 1000000, SalaryAmt = 5000000 WHERE EmpRowID = 'HAT1'")
         Exec("INSERT INTO HR_tblEmpQuit (RowID, EmpRowID, QuitID, Date1) SELECT 'HAT1', 'HAT1', 'Q1', p.Date1 + INTERVAL 9 DAY FROM AD_tblPeriodList p WHERE p.PeriodID = '" & JS_PeriodID & "'")
+        Exec("DELETE FROM HS_tblPaymentDetail WHERE MRowID = 'HATV'") : Exec("DELETE FROM HS_tblPayment WHERE MRowID = 'HATV'")
+        Exec("INSERT INTO HS_tblPayment (MRowID, BranchID, PeriodID, IsAdvance) VALUES ('HATV', 'CN01', '" & JS_PeriodID & "', 1)")
+        Exec("INSERT INTO HS_tblPaymentDetail (MRowID, EmpRowID, Amount) VALUES ('HATV', 'HAT1', 1500000), ('HATV', 'HAT2', 2500000)")
         Dim screen = Session.Open(code)
         If screen.Controls.Find("AP_Option2Chk1", True).Length > 0 Then
             Session.Find(Of Welvotro.AP.AP_Option2Chk)(screen, "AP_Option2Chk1").ValueGrp = opt

@@ -81,9 +81,9 @@ DELIMITER ;
 
 DELIMITER //
 
--- HA73/HA74 (HS's payment lists): each employee's net pay of the period, iFilter 1 those paid by transfer (an account in force
--- at the period's end, at the bank BankObjID when one is named), 2 those paid in cash (no account); written as
--- z<OutputName>_HS_tmpPayment2 for the pivot.
+-- HA73/HA74 (HS's payment lists): each employee's net pay of the period (iReport 1) or the advances its slips paid him (2, Tạm ứng),
+-- iFilter 1 those paid by transfer (an account in force at the period's end, at the bank BankObjID when one is named), 2 those paid
+-- in cash (no account); written as z<OutputName>_HS_tmpPayment2 for the pivot.
 CREATE PROCEDURE HS_rptPayment(IN SessionID VARCHAR(20), IN PeriodID VARCHAR(10), IN BankObjID VARCHAR(50), IN DepartID VARCHAR(50), IN EmpID VARCHAR(20),
     IN iReport TINYINT, IN iFilter TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN UserID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
@@ -95,7 +95,10 @@ BEGIN
     SELECT e.BranchID3 AS BranchID, e.DepartID3 AS DepartID, e.DepartName, e.EmpID, e.EmpName, IFNULL(x.SexName1, '') AS SexName1, e.JobTitleName1,
            s.PeriodID, s.RemainAmt, IFNULL(b.BankObjID, '') AS BankObjID, IFNULL(o.ObjectName1, '') AS ObjectName1, IFNULL(b.AcctNo, '') AS BankNo,
            IFNULL(b.Owner, '') AS OwnerName, IFNULL(o.ObjectName1, '') AS BankName, IFNULL(o.Address1, '') AS BankAddress, '' AS BankBranch
-      FROM HS_tblSalary s
+      FROM (SELECT s1.PeriodID, s1.EmpRowID, s1.RemainAmt FROM HS_tblSalary s1 WHERE iReport <> 2
+            UNION ALL
+            SELECT p.PeriodID, d.EmpRowID, SUM(d.Amount) FROM HS_tblPaymentDetail d JOIN HS_tblPayment p ON p.MRowID = d.MRowID
+             WHERE iReport = 2 AND d.SessionID = '' AND p.IsAdvance AND p.PeriodID = PeriodID GROUP BY p.PeriodID, d.EmpRowID) s
       JOIN HR_tmpEmp e ON e.EmpRowID = s.EmpRowID
       LEFT JOIN CL_tblSexList x ON x.SexID = e.SexID
       LEFT JOIN HR_tblEmpBank b ON b.RowID = (SELECT b2.RowID FROM HR_tblEmpBank b2 WHERE b2.EmpRowID = e.EmpRowID AND b2.Date1 <= vDate2

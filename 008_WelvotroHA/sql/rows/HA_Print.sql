@@ -292,3 +292,26 @@ INSERT INTO FR_tblFastReportSQL (MRowID, DataID, SQLQuery, IsPivot) VALUES
 ('FRHA72201', 'DT1', 'SELECT t.DepartID, MAX(t.DepartName) AS DepartName, COUNT(*) AS iEmp, SUM(t.WorkDayO) AS WorkDayO, SUM(t.SalaryAmt) AS SalaryAmt, SUM(t.Allowance) AS Allowance, SUM(t.BonusAmt) AS BonusAmt, SUM(t.IncomeAmt1) AS IncomeAmt1, SUM(t.InsurAmt) AS InsurAmt, SUM(t.AmountPIT) AS AmountPIT, SUM(t.AdvanceAmt) AS AdvanceAmt, SUM(t.RemainAmt) AS RemainAmt FROM [z@OutputName_HS_tmpSalarySumY2] t GROUP BY t.DepartID ORDER BY t.DepartID', 1),
 ('FRHA77201', 'DT1', 'SELECT t.DepartID, MAX(t.DepartName) AS DepartName, COUNT(*) AS iEmp, SUM(t.PayAmt) AS PayAmt, SUM(t.BankFee) AS BankFee FROM [z@OutputName_HA_rptPaymentD] t GROUP BY t.DepartID ORDER BY t.DepartID', 1),
 ('FRHA76201', 'DT1', 'SELECT t.DepartID, MAX(t.DepartName) AS DepartName, COUNT(*) AS iEmp, SUM(t.PayAmt1) AS PayAmt1, SUM(t.PayAmt2) AS PayAmt2, SUM(t.DiffAmt) AS DiffAmt FROM [z@OutputName_HA_rptSalaryDiff] t GROUP BY t.DepartID ORDER BY t.DepartID', 1);
+-- HA73's and HA74's option 2 (Tạm ứng): the advances that HS's slips of the period paid, by transfer and in cash, from the same table.
+INSERT INTO FR_tblFastReport (MRowID, ReportID, ReportName1, ReportName2, ReportTitle1, ReportTitle2, FolderName, FileName, FileSource, iRow) VALUES
+('FRHA73201', 'HA73.2', N'Bảng tạm ứng lương chuyển khoản', 'HA73.2', N'BẢNG TẠM ỨNG LƯƠNG CHUYỂN KHOẢN', 'HA73.2', 'HA', 'HA73.2.frx', N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="HA73.2">
+  <Dictionary><TableDataSource Name="DT1" ReferenceName="Data.DT1" Enabled="true"/></Dictionary>
+  <ReportPage Name="Page1">
+    <ReportTitleBand Name="Title1" Width="718.2" Height="28.35"><TextObject Name="t1" Width="718.2" Height="28.35" Text="BẢNG TẠM ỨNG LƯƠNG CHUYỂN KHOẢN" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/></ReportTitleBand>
+    <ColumnHeaderBand Name="Head1" Top="32.35" Width="718.2" Height="18.9"><TextObject Name="h1" Left="0.0" Width="102.6" Height="18.9" Text="Mã NV" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h2" Left="102.6" Width="102.6" Height="18.9" Text="Họ tên" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h3" Left="205.2" Width="102.6" Height="18.9" Text="Bộ phận" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h4" Left="307.8" Width="102.6" Height="18.9" Text="Số tài khoản" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h5" Left="410.4" Width="102.6" Height="18.9" Text="Chủ tài khoản" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h6" Left="513.0" Width="102.6" Height="18.9" Text="Ngân hàng" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h7" Left="615.6" Width="102.6" Height="18.9" Text="Tạm ứng" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/></ColumnHeaderBand>
+    <DataBand Name="Data1" Top="55.25" Width="718.2" Height="18.9" DataSource="DT1"><TextObject Name="d1" Left="0.0" Width="102.6" Height="18.9" Text="[DT1.EmpID]"/><TextObject Name="d2" Left="102.6" Width="102.6" Height="18.9" Text="[DT1.EmpName]"/><TextObject Name="d3" Left="205.2" Width="102.6" Height="18.9" Text="[DT1.DepartName]"/><TextObject Name="d4" Left="307.8" Width="102.6" Height="18.9" Text="[DT1.BankNo]"/><TextObject Name="d5" Left="410.4" Width="102.6" Height="18.9" Text="[DT1.OwnerName]"/><TextObject Name="d6" Left="513.0" Width="102.6" Height="18.9" Text="[DT1.BankName]"/><TextObject Name="d7" Left="615.6" Width="102.6" Height="18.9" Text="[DT1.RemainAmt]" HorzAlign="Right"/></DataBand>
+  </ReportPage>
+</Report>', 1),
+('FRHA74201', 'HA74.2', N'Bảng tạm ứng lương tiền mặt', 'HA74.2', N'BẢNG TẠM ỨNG LƯƠNG TIỀN MẶT', 'HA74.2', 'HA', 'HA74.2.frx', N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="HA74.2">
+  <Dictionary><TableDataSource Name="DT1" ReferenceName="Data.DT1" Enabled="true"/></Dictionary>
+  <ReportPage Name="Page1">
+    <ReportTitleBand Name="Title1" Width="718.2" Height="28.35"><TextObject Name="t1" Width="718.2" Height="28.35" Text="BẢNG TẠM ỨNG LƯƠNG TIỀN MẶT" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/></ReportTitleBand>
+    <ColumnHeaderBand Name="Head1" Top="32.35" Width="718.2" Height="18.9"><TextObject Name="h1" Left="0.0" Width="179.6" Height="18.9" Text="Mã NV" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h2" Left="179.6" Width="179.6" Height="18.9" Text="Họ tên" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h3" Left="359.1" Width="179.6" Height="18.9" Text="Bộ phận" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h4" Left="538.7" Width="179.6" Height="18.9" Text="Tạm ứng" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/></ColumnHeaderBand>
+    <DataBand Name="Data1" Top="55.25" Width="718.2" Height="18.9" DataSource="DT1"><TextObject Name="d1" Left="0.0" Width="179.6" Height="18.9" Text="[DT1.EmpID]"/><TextObject Name="d2" Left="179.6" Width="179.6" Height="18.9" Text="[DT1.EmpName]"/><TextObject Name="d3" Left="359.1" Width="179.6" Height="18.9" Text="[DT1.DepartName]"/><TextObject Name="d4" Left="538.7" Width="179.6" Height="18.9" Text="[DT1.RemainAmt]" HorzAlign="Right"/></DataBand>
+  </ReportPage>
+</Report>', 1);
+INSERT INTO FR_tblFastReportSQL (MRowID, DataID, SQLQuery, IsPivot) VALUES
+('FRHA73201', 'DT1', 'SELECT * FROM [z@OutputName_HS_tmpPayment2] ORDER BY DepartID, EmpID', 1),
+('FRHA74201', 'DT1', 'SELECT * FROM [z@OutputName_HS_tmpPayment2] ORDER BY DepartID, EmpID', 1);
