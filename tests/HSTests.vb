@@ -321,7 +321,8 @@ Public Class HSTests
     End Sub
 
     ' The reports' prints (their first option, by employee; HS37's and HS42's the pay slips through a bank): Print opens the templates
-    ' of the code and previews the period's results, slips, allowances, goods, bonus and loans, HST2's 500,000 of product pay among them.
+    ' of the code and previews the period's results, slips, allowances, goods, bonus and loans, HST2's 500,000 of product pay among them;
+    ' HS37's advances (its second pay time, Giữa kỳ) the advance slip's 1,200,000.
     <Theory>
     <InlineData("HS31", "HST1", "6,000,000")>
     <InlineData("HS32", "HST1", "6,000,000")>
@@ -330,6 +331,7 @@ Public Class HSTests
     <InlineData("HS35", "HST2", "3,500,000")>
     <InlineData("HS36", "HST1", "9,500,000")>
     <InlineData("HS37", "HST1", "3,000,000")>
+    <InlineData("HS37", "HST1", "1,200,000", 2)>
     <InlineData("HS40", "HST1", "5,000,000")>
     <InlineData("HS41", "HST2", "250,000")>
     <InlineData("HS42", "HST1", "3,000,000")>
@@ -339,7 +341,7 @@ Public Class HSTests
     <InlineData("HS87", "HST1", "10,650,000")>
     <InlineData("HS88", "HST2", "500,000")>
     <InlineData("HS89", "HST1", "9,500,000")>
-    Public Sub SalaryReports_PrintTheResults(code As String, emp As String, amount As String)
+    Public Sub SalaryReports_PrintTheResults(code As String, emp As String, amount As String, Optional payTime As Byte = 1)
         Results()
         Exec("UPDATE HS_tblSalary SET SalaryAmt1 = 3500000, SalaryAmt2 = 500000 WHERE EmpRowID = 'HST2'")
         Dim p = "'" & JS_PeriodID & "'"
@@ -353,6 +355,11 @@ Public Class HSTests
         Exec("INSERT INTO HS_tblLoan (MRowID, BranchID, PeriodID) VALUES ('HSTL', 'CN01', " & p & ")")
         Exec("INSERT INTO HS_tblLoanDetail (MRowID, EmpRowID, LoanAmt, PayAmt) VALUES ('HSTL', 'HST1', 2000000, 200000)")
         Dim screen = Session.Open(code)
+        If payTime = 2 Then
+            Exec("INSERT INTO HS_tblPayment (MRowID, BranchID, PeriodID, BankObjID, IsAdvance) VALUES ('HSTV', 'CN01', " & p & ", 'B', 1)")
+            Exec("INSERT INTO HS_tblPaymentDetail (MRowID, EmpRowID, Amount) VALUES ('HSTV', 'HST1', 1200000)")
+            Session.Find(Of Welvotro.AP.AP_Option3)(screen, "optPayTime").Value = payTime
+        End If
         Session.Press(screen, "btnPrint")
         Dim texts As New List(Of String)
         Dim walk As Action(Of Control) = Sub(c)
