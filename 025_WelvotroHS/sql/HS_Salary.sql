@@ -81,9 +81,9 @@ DELIMITER ;
 
 DELIMITER //
 
--- HA73/HA74 (HS's payment lists): each employee's net pay of the period, iFilter 1 those paid by transfer (an account in force
--- at the period's end, at the bank BankObjID when one is named), 2 those paid in cash (no account); written as
--- z<OutputName>_HS_tmpPayment2 for the pivot.
+-- HA73/HA74 (HS's payment lists): each employee's net pay of the period (iReport 1) or the advances its slips paid him (2, Tạm ứng),
+-- iFilter 1 those paid by transfer (an account in force at the period's end, at the bank BankObjID when one is named), 2 those paid
+-- in cash (no account); written as z<OutputName>_HS_tmpPayment2 for the pivot.
 CREATE PROCEDURE HS_rptPayment(IN SessionID VARCHAR(20), IN PeriodID VARCHAR(10), IN BankObjID VARCHAR(50), IN DepartID VARCHAR(50), IN EmpID VARCHAR(20),
     IN iReport TINYINT, IN iFilter TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN UserID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
@@ -95,7 +95,10 @@ BEGIN
     SELECT e.BranchID3 AS BranchID, e.DepartID3 AS DepartID, e.DepartName, e.EmpID, e.EmpName, IFNULL(x.SexName1, '') AS SexName1, e.JobTitleName1,
            s.PeriodID, s.RemainAmt, IFNULL(b.BankObjID, '') AS BankObjID, IFNULL(o.ObjectName1, '') AS ObjectName1, IFNULL(b.AcctNo, '') AS BankNo,
            IFNULL(b.Owner, '') AS OwnerName, IFNULL(o.ObjectName1, '') AS BankName, IFNULL(o.Address1, '') AS BankAddress, '' AS BankBranch
-      FROM HS_tblSalary s
+      FROM (SELECT s1.PeriodID, s1.EmpRowID, s1.RemainAmt FROM HS_tblSalary s1 WHERE iReport <> 2
+            UNION ALL
+            SELECT p.PeriodID, d.EmpRowID, SUM(d.Amount) FROM HS_tblPaymentDetail d JOIN HS_tblPayment p ON p.MRowID = d.MRowID
+             WHERE iReport = 2 AND d.SessionID = '' AND p.IsAdvance AND p.PeriodID = PeriodID GROUP BY p.PeriodID, d.EmpRowID) s
       JOIN HR_tmpEmp e ON e.EmpRowID = s.EmpRowID
       LEFT JOIN CL_tblSexList x ON x.SexID = e.SexID
       LEFT JOIN HR_tblEmpBank b ON b.RowID = (SELECT b2.RowID FROM HR_tblEmpBank b2 WHERE b2.EmpRowID = e.EmpRowID AND b2.Date1 <= vDate2
@@ -113,7 +116,8 @@ DELIMITER ;
 DELIMITER //
 
 -- HA75/HS's pay slip: each employee's results of the period with the rates the calculation used, written as
--- z<OutputName>_HS_tmpSalaryCard3, which the pivot reads.
+-- z<OutputName>_HS_tmpSalaryCard3, which the pivot reads to mail each employee (EmpRowID) his slip: HS36's first template
+-- (MailRowID) as a PDF to his office e-mail, else his own (EmpEmail).
 CREATE PROCEDURE HS_rptSalaryCard(IN SessionID VARCHAR(20), IN PeriodID VARCHAR(10), IN DepartID VARCHAR(50), IN EmpID VARCHAR(20),
     IN IsAudit BOOLEAN, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN UserID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
@@ -124,7 +128,9 @@ BEGIN
     CREATE TEMPORARY TABLE HR_tmpOut AS
     SELECT e.BranchID3 AS BranchID, e.DepartID3 AS DepartID, e.DepartName, e.EmpID, e.EmpName, e.JobTitleName1, s.PeriodID,
            s.SalaryBasic, s.SalaryInsur, s.SalaryBonus, s.WorkDayO, s.WorkDayB, s.OffDay2, s.SalaryAmt1, s.SalaryAmt2, s.SalaryAmt,
-           s.Allowance, s.BonusAmt, s.IncomeAmt1, s.IncomeAmt2, s.InsurAmt, s.UnionAmt, s.AmountPIT, s.AdvanceAmt, s.RemainAmt
+           s.Allowance, s.BonusAmt, s.IncomeAmt1, s.IncomeAmt2, s.InsurAmt, s.UnionAmt, s.AmountPIT, s.AdvanceAmt, s.RemainAmt,
+           e.EmpRowID, IF(e.O_Email = '', e.P_Email, e.O_Email) AS EmpEmail,
+           IFNULL((SELECT MIN(f.MRowID) FROM FR_tblFastReport f WHERE f.ReportID = 'HS36'), '') AS MailRowID
       FROM HS_tblSalary s
       JOIN HR_tmpEmp e ON e.EmpRowID = s.EmpRowID
      WHERE s.PeriodID = PeriodID AND e.DepartID3 LIKE HR_fnLike(DepartID) AND e.EmpID LIKE HR_fnLike(EmpID)
