@@ -358,6 +358,19 @@ Public Class PMTests
         Assert.Contains(expected, Preview(screen, code))
     End Sub
 
+    ' PM56's Pivot reads the period's lines that its procedure keeps for it: the receipt of 5 and the return of 2, signed.
+    <Fact>
+    Public Sub ViewPivot_KeepsTheLinesItsPivotReads()
+        Clear()
+        SavedDoc("PI", 5D, 20000D)
+        SavedDoc("PT", 2D, 20000D)
+        Dim screen = Session.Open("PM56")
+        Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date1 = Today
+        Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date2 = Today
+        Session.Press(screen, "btnPivot")
+        Assert.Equal({"PI 5", "PT -2"}, Rows("SELECT CONCAT(v.TransID, ' ', ROUND(v.QtyUM1)) FROM `z" & JS_OutputName & "_PM_tmpViewPivot` v WHERE v.ItemID = '" & Item & "' ORDER BY v.TransID"))
+    End Sub
+
     ' The screens of PM that lay out their grids from start-up rows open from the menu with no error.
     <Theory>
     <InlineData("PT")>

@@ -150,6 +150,9 @@ BEGIN
            l.ItemGrpID, l.ItemID, l.ItemName1, l.StoreID, l.UMID1, IF(l.TransID = 'PT', -1, 1) * l.QtyUM1 AS QtyUM1,
            IF(l.TransID = 'PT', -1, 1) * l.BaseAmtBefVat AS BaseAmtBefVat, IF(l.TransID = 'PT', -1, 1) * l.BaseAmtVat AS BaseAmtVat
       FROM PM_tmpLine l ORDER BY l.DocumentDate, l.DocumentID;
+    -- The screen's pivot reads the lines under the name without a number.
+    SET @PM_sql = CONCAT('CREATE OR REPLACE TABLE `z', REPLACE(CONCAT(IFNULL(OutputName, ''), '_PM_tmpViewPivot'), '`', '``'), '` AS SELECT o.* FROM PM_tmpOut o');
+    PREPARE PM_stmt FROM @PM_sql; EXECUTE PM_stmt; DEALLOCATE PREPARE PM_stmt;
     CALL PM_spReport_Output(OutputName, 'PM_tmpViewPivot', IsReturn);
 END //
 

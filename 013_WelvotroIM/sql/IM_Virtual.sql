@@ -93,7 +93,7 @@ BEGIN
               LEFT JOIN CL_tblItemGrp g ON g.ItemGrpID = l.LimitID
              GROUP BY l.LimitID, l.MinQty, l.MaxQty, l.MinAmt, l.MaxAmt) x
      WHERE (IFNULL(iLimit, 3) IN (1, 3) AND x.StockValue < x.MinLimit) OR (IFNULL(iLimit, 3) IN (2, 3) AND x.MaxLimit > 0 AND x.StockValue > x.MaxLimit);
-    CALL IM_spRpt_Keep(OutputName, 'IM_tmp20Safety2');
+    CALL IM_spRpt_Keep(OutputName, 'IM_tmp20Safety');
     SELECT o.* FROM IM_ttOut o ORDER BY o.LimitID;
     DROP TEMPORARY TABLE IF EXISTS IM_ttOut;
     DROP TEMPORARY TABLE IF EXISTS IM_ttLim;
