@@ -444,4 +444,36 @@ Public Class APTests
         End Try
     End Sub
 
+    ' A voucher's rules are its start-up rows (AP_tblFrame2Sub): the order's Setup lists PO's codes; PO1 ticked off there and saved
+    ' comes back on reopen, and the order then takes no line typed in by hand (DetailAdd's IsDisable("PO1")).
+    <Fact>
+    Public Sub VoucherRules_SetOnTheOrdersSetupComeBackAndTheOrderHonoursThem()
+        Dim screen = Session.Open("PO")
+        Dim group = Session.Find(Of JS_GroupControl)(screen, "grbList")
+        Dim setup As Action = Sub() group.PerformCustomButtonClick(group.CustomHeaderButtons.Cast(Of DevExpress.XtraEditors.ButtonPanel.IBaseButton).First(Function(b) "Setup".Equals(b.Properties.Tag)))
+        Dim codes = "", disabled = ""
+        Try
+            OnDialog(Of Welvotro.PM.PM_frmFrameworkPO)(Sub(f)
+                                                           Dim grid = Session.Find(Of GridView)(f, "dgbList")
+                                                           codes = String.Join(" ", Enumerable.Range(0, grid.RowCount).Select(Function(i) grid.GetRowCellValue(i, "CodeID")))
+                                                           Session.Press(f, "btnEdit")
+                                                           grid.SetRowCellValue(0, "IsDisable", True)
+                                                           Session.Press(f, "btnSave")
+                                                           f.DialogResult = DialogResult.Cancel
+                                                       End Sub, setup)
+            OnDialog(Of Welvotro.PM.PM_frmFrameworkPO)(Sub(f)
+                                                           Dim grid = Session.Find(Of GridView)(f, "dgbList")
+                                                           disabled = grid.GetRowCellValue(0, "CodeID") & " " & CBool(grid.GetRowCellValue(0, "IsDisable"))
+                                                           f.DialogResult = DialogResult.Cancel
+                                                       End Sub, setup)
+            Session.Press(screen, "btnAdd")
+            GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(screen, {New KeyEventArgs(Keys.F8)})
+            Assert.Equal("PO1 PO2 PO3 PO4 PO5 PO6 PO7", codes)
+            Assert.Equal("PO1 True", disabled)
+            Assert.Equal(0, Session.Find(Of GridView)(screen, "dgbItem").RowCount)
+        Finally
+            Exec("UPDATE AP_tblFrame2Sub SET IsDisable = 0 WHERE CodeID = 'PO1'")
+        End Try
+    End Sub
+
 End Class
