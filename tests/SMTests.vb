@@ -754,16 +754,20 @@ Public Class SMTests
         Assert.Contains(expected, cells)
     End Sub
 
-    ' A report row's double-click on the order's number opens SO on that order alone (another order of the day, T7SO-2, left out).
+    ' A report row's double-click on the order's number opens SO on that order alone (another order of the day, T7SO-2, left out);
+    ' SM63's elsewhere on the row opens SI on the note alone (another note of the day, T7SI-2, left out).
     <Theory>
-    <InlineData("SM61", "SOID")>
-    <InlineData("SM63", "OrderID")>
-    <InlineData("SM69", "colSOID")>
-    <InlineData("SM72", "colSOID")>
-    Public Sub Report_DoubleClickOpensTheOrder(code As String, column As String)
+    <InlineData("SM61", "SOID", "OrderID", "T7SO-1")>
+    <InlineData("SM63", "OrderID", "OrderID", "T7SO-1")>
+    <InlineData("SM63", "DocumentID", "DocumentID", "T7SI-1")>
+    <InlineData("SM69", "colSOID", "OrderID", "T7SO-1")>
+    <InlineData("SM72", "colSOID", "OrderID", "T7SO-1")>
+    Public Sub Report_DoubleClickOpensTheDocument(code As String, column As String, field As String, expected As String)
         OrderSixDelivered()
         Exec("DELETE FROM SM_tblOrder WHERE MRowID = 'T7SO2'")
         Exec("INSERT INTO SM_tblOrder (MRowID, OrderID, ObjectID, BranchID) VALUES ('T7SO2', 'T7SO-2', '" & Customer & "', '" & JS_BranchID & "')")
+        Exec("INSERT INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, ObjectID, BranchID, TransID) VALUES ('T7SI2', 'T7SI-2', CURDATE(), '" & Customer & "', '" & JS_BranchID & "', 'SI')")
+        Exec("INSERT INTO SM_tblDelivery (MRowID) VALUES ('T7SI2')")
         Exec("UPDATE SM_tblOrder SET OrderDate = CURDATE() WHERE MRowID IN ('T7SO', 'T7SO2')")
         Dim screen = Session.Open(code)
         Dim period = screen.Controls.Find("AP_PeriodDate1", True).OfType(Of Welvotro.AP.AP_ucPeriodDate).SingleOrDefault()
@@ -773,8 +777,8 @@ Public Class SMTests
         Dim rows = Session.Find(Of GridView)(screen, "dgbGrid")
         GetType(GridView).GetMethod("OnRowCellClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(rows, {0, rows.Columns.Cast(Of DevExpress.XtraGrid.Columns.GridColumn).Single(Function(c) c.Name = column), MouseButtons.Left, 2, Point.Empty})
         Application.DoEvents()
-        Dim order = screen.MdiParent.MdiChildren.OfType(Of Welvotro.SM.SM_frmOrder).Single()
-        Assert.Equal({"T7SO-1"}, Grid(order, "dgvList", "OrderID"))
+        Dim opened = screen.MdiParent.MdiChildren.Single(Function(f) f IsNot screen AndAlso Not TypeOf f Is Welvotro.AD.AD_frmDashboard)
+        Assert.Equal({expected}, Grid(opened, "dgvList", field))
     End Sub
 
     ' The note's Weigh button links a truck ticket weighed in and out to the saved note, with the weight the user enters there.

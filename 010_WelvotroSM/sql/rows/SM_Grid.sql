@@ -63,6 +63,16 @@ INSERT INTO AP_tblFindBar (FindID, DataFind, DataField, DataType, DataCaption1, 
 ('SO', 'OrderID', 'OrderID', 4, N'Số đơn hàng', 'Number', 'Like', 1), ('SO', 'ObjectID', 'ObjectID', 4, N'Khách hàng', 'Customer', 'Like', 2),
 ('SO', 'OrderDate', 'OrderDate', 3, N'Ngày', 'Date', '=', 3), ('SO', 'PeriodID', 'PeriodID', 4, N'Kỳ', 'Period', 'Like', 4),
 ('SO', 'iClosed', 'iClosed', 1, N'Đã đóng', 'Closed', '=', 5);
+-- SI's and ST's the same on SM_spDelivery_Find's list (alias G): the number a drill-down fills (DocumentID), and the date, period,
+-- iHadSV and iClosed of their default finds. IsNoneVat, which their iLoad 0 find also asks for, is left out: with it the list would
+-- drop every note saved with the box unticked, as notes are by default.
+INSERT INTO AP_tblFindBar (FindID, DataFind, DataField, DataType, DataCaption1, DataCaption2, DataFunc, iRow) VALUES
+('SI', 'DocumentID', 'DocumentID', 4, N'Số chứng từ', 'Number', 'Like', 1), ('SI', 'ObjectID', 'ObjectID', 4, N'Khách hàng', 'Customer', 'Like', 2),
+('SI', 'DocumentDate', 'DocumentDate', 3, N'Ngày', 'Date', '=', 3), ('SI', 'PeriodID', 'PeriodID', 4, N'Kỳ', 'Period', 'Like', 4),
+('SI', 'iHadSV', 'iHadSV', 1, N'Đã lập hóa đơn', 'Invoiced', '<=', 5), ('SI', 'iClosed', 'iClosed', 1, N'Đã đóng', 'Closed', '=', 6),
+('ST', 'DocumentID', 'DocumentID', 4, N'Số chứng từ', 'Number', 'Like', 1), ('ST', 'ObjectID', 'ObjectID', 4, N'Khách hàng', 'Customer', 'Like', 2),
+('ST', 'DocumentDate', 'DocumentDate', 3, N'Ngày', 'Date', '=', 3), ('ST', 'PeriodID', 'PeriodID', 4, N'Kỳ', 'Period', 'Like', 4),
+('ST', 'iHadSV', 'iHadSV', 1, N'Đã lập hóa đơn', 'Invoiced', '<=', 5), ('ST', 'iClosed', 'iClosed', 1, N'Đã đóng', 'Closed', '=', 6);
 
 -- The delivery note (SM_frmDelivery, GridID SI) and the sales return (SM_frmReturn, ST) the same: their lines XI, the lines'
 -- accounts XA (both bound to SM_spDeliveryItem_Load's columns) and their commissions XC.

@@ -58,3 +58,8 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('SQC', 'PerCom', 'PerCom', N'% Hoa hồng', 60, 2, 2, 'N2', 5, 0, 1, 1),
 ('SQC', 'BaseAmt', 'BaseAmt', N'Doanh số', 110, 2, 0, 'B', 6, 1, 0, 1),
 ('SQC', 'ComAmt', 'ComAmt', N'Hoa hồng', 110, 2, 2, 'B', 7, 1, 1, 1);
+-- SQ's find bar as SO's: the number a drill-down fills (QuoteID), and the date, period and iClosed of its default find.
+INSERT INTO AP_tblFindBar (FindID, DataFind, DataField, DataType, DataCaption1, DataCaption2, DataFunc, iRow) VALUES
+('SQ', 'QuoteID', 'QuoteID', 4, N'Số báo giá', 'Number', 'Like', 1), ('SQ', 'ObjectID', 'ObjectID', 4, N'Khách hàng', 'Customer', 'Like', 2),
+('SQ', 'QuoteDate', 'QuoteDate', 3, N'Ngày', 'Date', '=', 3), ('SQ', 'PeriodID', 'PeriodID', 4, N'Kỳ', 'Period', 'Like', 4),
+('SQ', 'iClosed', 'iClosed', 1, N'Đã đóng', 'Closed', '=', 5);
