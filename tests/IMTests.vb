@@ -38,8 +38,8 @@ Public Class IMTests
                  "SELECT MRowID FROM IM_tblRequireItem WHERE ItemID = '" & Item & "' UNION SELECT MRowID FROM IM_tblRecordItem WHERE ItemID = '" & Item & "' UNION " &
                  "SELECT MRowID FROM IM_tblMasterItem WHERE ItemID = '" & Item & "')")
         Next
-        Exec("DELETE FROM SM_tblOrder WHERE MRowID = 'T9MSO'")
-        For Each t In {"IM_tblEntryItem", "IM_tblMoveItem", "IM_tblRequireItem", "IM_tblRecordItem", "SM_tblOrderItem", "IM_tblSafetyStockItem", "IM_tblMasterItem", "IM_tblEvaluteItem"}
+        Exec("DELETE FROM SM_tblOrder WHERE MRowID = 'T9MSO'") : Exec("DELETE FROM PM_tblOrder WHERE MRowID = 'T9MPO'")
+        For Each t In {"IM_tblEntryItem", "IM_tblMoveItem", "IM_tblRequireItem", "IM_tblRecordItem", "SM_tblOrderItem", "PM_tblOrderItem", "IM_tblSafetyStockItem", "IM_tblMasterItem", "IM_tblEvaluteItem"}
             Exec("DELETE FROM " & t & " WHERE ItemID = '" & Item & "'")
         Next
         JS_dtAcct = Nothing : JS_dtStore = Nothing : JS_dtObject = Nothing : JS_dtItem = Nothing : JS_dtUnit = Nothing
@@ -720,5 +720,22 @@ Public Class IMTests
         Pick(screen, "btnBOM")
         Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
         Assert.Equal({"T9IMM 11"}, Enumerable.Range(0, lines.RowCount).Select(Function(i) lines.GetRowCellValue(i, "ItemID") & " " & CDec(lines.GetRowCellValue(i, "QtyUM1")).ToString("0.##")))
+    End Sub
+
+    ' IR's purchase-order picker lists the approved open orders of its object and brings in the lines ticked of those chosen.
+    <Fact>
+    Public Sub PurchaseOrderPicker_OfAReceiptRequisition_BringsInTheLinesOfTheTickedOrders()
+        Clear()
+        Exec("INSERT INTO PM_tblOrder (MRowID, OrderID, OrderDate, ObjectID, BranchID, TransID) VALUES ('T9MPO', 'T9MPO', CURDATE(), 'T9MO', '" & JS_BranchID & "', 'PO')")
+        Exec("INSERT INTO PM_tblOrderItem (RowID, MRowID, ItemID, StoreID, QtyUM1) VALUES ('T9MPO1', 'T9MPO', '" & Item & "', '" & S1 & "', 4)")
+        Dim screen = Session.Open("IR")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "slkObjectID", "T9MO")
+        Session.Enter(screen, "slkAssignTo", JS_LoginID)
+        Session.Enter(screen, "cmbTransRQ", "PO")
+        Pick(screen, "txtPOID", "T9MPO")
+        Assert.Equal("T9MPO", Session.Find(Of Control)(screen, "txtPOID").Text)
+        Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
+        Assert.Equal({Item & " 4"}, Enumerable.Range(0, lines.RowCount).Select(Function(i) lines.GetRowCellValue(i, "ItemID") & " " & CDec(lines.GetRowCellValue(i, "QtyUM1")).ToString("0.##")))
     End Sub
 End Class

@@ -91,7 +91,7 @@ CREATE PROCEDURE PM_spOrder_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), 
 BEGIN
     SET @PM_TransID = TransID;
     SET @PM_sql = CONCAT('SELECT P.* FROM (SELECT o.*, DATE_FORMAT(o.OrderDate, ''%Y/%m'') AS PeriodID, ',
-        'IFNULL(c.ObjectName1, '''') AS ObjectName1, 0 AS ProgrPO, ',
+        'o.OrderID AS DocumentID, o.OrderDate AS DocumentDate, IFNULL(c.ObjectName1, '''') AS ObjectName1, 0 AS ProgrPO, ',
         '(SELECT IFNULL(SUM(d.OrglAmt), 0) FROM PM_tblOrderItem d WHERE d.MRowID = o.MRowID) AS OrglAmt, ',
         '(SELECT IFNULL(SUM(d.BaseAmt), 0) FROM PM_tblOrderItem d WHERE d.MRowID = o.MRowID) AS BaseAmt ',
         'FROM PM_tblOrder o LEFT JOIN CL_tblObjectList c ON c.ObjectID = o.ObjectID ',

@@ -215,10 +215,21 @@ CREATE PROCEDURE IM_spRequireItem_SSI(IN SessionID VARCHAR(20), IN TransID VARCH
 BEGIN CALL IM_spRequireItem_Pick(SessionID, 'SO'); END //
 CREATE PROCEDURE IM_spRequireItem_RST(IN SessionID VARCHAR(20), IN TransID VARCHAR(10), IN IsLoad BOOLEAN)
 BEGIN CALL IM_spRequireItem_Pick(SessionID, 'SO'); END //
+-- The purchase-order pickers' lines (IsLoad 0): those of the orders ticked under SessionID (mRowID, dRowID: order and line); IsLoad 1: those kept.
+CREATE PROCEDURE IM_spRequireItem_GPO(IN SessionID VARCHAR(20), IN IsLoad BOOLEAN)
+BEGIN
+    IF IFNULL(IsLoad, 0) THEN CALL IM_spRequireItem_Pick(SessionID, 'PO');
+    ELSE
+        SELECT d.MRowID AS mRowID, d.RowID AS dRowID, o.OrderID AS DocumentID, d.SOMRowID, d.SODRowID, d.ItemID, IFNULL(c.ItemName1, '') AS ItemName1,
+               d.ColorID, d.SizeID, d.AbcID, d.StoreID, IFNULL(c.UMID1, '') AS UMID1, IFNULL(c.UMID2, '') AS UMID2, d.QtyUM1, d.QtyUM2, d.QtyUM3
+          FROM PM_tblOrderItem d JOIN PM_tblOrder o ON o.MRowID = d.MRowID LEFT JOIN CL_tblItemList c ON c.ItemID = d.ItemID
+         WHERE EXISTS (SELECT 1 FROM CZ_tblSelectedList s WHERE s.SessionID = SessionID AND s.MRowID = d.MRowID);
+    END IF;
+END //
 CREATE PROCEDURE IM_spRequireItem_RPI(IN SessionID VARCHAR(20), IN TransID VARCHAR(10), IN IsLoad BOOLEAN)
-BEGIN CALL IM_spRequireItem_Pick(SessionID, 'PO'); END //
+BEGIN CALL IM_spRequireItem_GPO(SessionID, IsLoad); END //
 CREATE PROCEDURE IM_spRequireItem_SPT(IN SessionID VARCHAR(20), IN TransID VARCHAR(10), IN IsLoad BOOLEAN)
-BEGIN CALL IM_spRequireItem_Pick(SessionID, 'PO'); END //
+BEGIN CALL IM_spRequireItem_GPO(SessionID, IsLoad); END //
 CREATE PROCEDURE IM_spRequireItem_SME(IN SessionID VARCHAR(20), IN TransID VARCHAR(10), IN TransRQ VARCHAR(10), IN IsLoad BOOLEAN)
 BEGIN CALL IM_spRequireItem_Pick(SessionID, 'MO'); END //
 CREATE PROCEDURE IM_spRequireItem_RMI(IN SessionID VARCHAR(20), IN TransID VARCHAR(10), IN TransRQ VARCHAR(10), IN IsLoad BOOLEAN)
