@@ -738,4 +738,20 @@ Public Class IMTests
         Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
         Assert.Equal({Item & " 4"}, Enumerable.Range(0, lines.RowCount).Select(Function(i) lines.GetRowCellValue(i, "ItemID") & " " & CDec(lines.GetRowCellValue(i, "QtyUM1")).ToString("0.##")))
     End Sub
+
+    ' IS's sales-order picker brings in the lines ticked of the orders chosen.
+    <Fact>
+    Public Sub SalesOrderPicker_OfAnIssueRequisition_BringsInTheLinesOfTheTickedOrders()
+        Clear()
+        Exec("INSERT INTO SM_tblOrder (MRowID, OrderID, OrderDate, ObjectID, BranchID, TransID) VALUES ('T9MSO', 'T9MSO', CURDATE(), 'T9MO', '" & JS_BranchID & "', 'SO')")
+        Exec("INSERT INTO SM_tblOrderItem (RowID, MRowID, ItemID, StoreID, QtyUM1) VALUES ('T9MSO1', 'T9MSO', '" & Item & "', '" & S1 & "', 5)")
+        Dim screen = Session.Open("IS")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "slkObjectID", "T9MO")
+        Session.Enter(screen, "slkAssignTo", JS_LoginID)
+        Session.Enter(screen, "cmbTransRQ", "SO")
+        Pick(screen, "txtSOID", "T9MSO")
+        Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
+        Assert.Equal({Item & " 5"}, Enumerable.Range(0, lines.RowCount).Select(Function(i) lines.GetRowCellValue(i, "ItemID") & " " & CDec(lines.GetRowCellValue(i, "QtyUM1")).ToString("0.##")))
+    End Sub
 End Class

@@ -211,10 +211,11 @@ BEGIN
     DROP TEMPORARY TABLE IF EXISTS IM_ttReq;
 END //
 
+-- The sales-order pickers' lines: IsLoad 0, those of the orders ticked (as IE's and II's picker lists them); IsLoad 1, those kept.
 CREATE PROCEDURE IM_spRequireItem_SSI(IN SessionID VARCHAR(20), IN TransID VARCHAR(10), IN IsLoad BOOLEAN)
-BEGIN CALL IM_spRequireItem_Pick(SessionID, 'SO'); END //
+BEGIN IF IFNULL(IsLoad, 0) THEN CALL IM_spRequireItem_Pick(SessionID, 'SO'); ELSE CALL IM_spInsideItem_GSO(SessionID, TransID, 0); END IF; END //
 CREATE PROCEDURE IM_spRequireItem_RST(IN SessionID VARCHAR(20), IN TransID VARCHAR(10), IN IsLoad BOOLEAN)
-BEGIN CALL IM_spRequireItem_Pick(SessionID, 'SO'); END //
+BEGIN IF IFNULL(IsLoad, 0) THEN CALL IM_spRequireItem_Pick(SessionID, 'SO'); ELSE CALL IM_spInsideItem_GSO(SessionID, TransID, 0); END IF; END //
 -- The purchase-order pickers' lines (IsLoad 0): those of the orders ticked under SessionID (mRowID, dRowID: order and line); IsLoad 1: those kept.
 CREATE PROCEDURE IM_spRequireItem_GPO(IN SessionID VARCHAR(20), IN IsLoad BOOLEAN)
 BEGIN
