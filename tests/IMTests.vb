@@ -754,4 +754,23 @@ Public Class IMTests
         Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
         Assert.Equal({Item & " 5"}, Enumerable.Range(0, lines.RowCount).Select(Function(i) lines.GetRowCellValue(i, "ItemID") & " " & CDec(lines.GetRowCellValue(i, "QtyUM1")).ToString("0.##")))
     End Sub
+
+    ' The outside-processing picker (a requisition of type IT) brings in the lines ticked of the purchase orders chosen, each with its order.
+    <Fact>
+    Public Sub OutsideProcessingPicker_OfARequisition_BringsInThePurchaseOrderLinesWithTheirOrder()
+        Clear()
+        Exec("INSERT INTO PM_tblOrder (MRowID, OrderID, OrderDate, ObjectID, BranchID, TransID) VALUES ('T9MPO', 'T9MPO', CURDATE(), 'T9MO', '" & JS_BranchID & "', 'PO')")
+        Exec("INSERT INTO PM_tblOrderItem (RowID, MRowID, ItemID, StoreID, QtyUM1) VALUES ('T9MPO1', 'T9MPO', '" & Item & "', '" & S1 & "', 4)")
+        Dim screen = Session.Open("IS")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "slkObjectID", "T9MO")
+        Session.Enter(screen, "slkAssignTo", JS_LoginID)
+        Session.Enter(screen, "cmbTransRQ", "PO")
+        Session.Enter(screen, "slkTransIV", "IT")
+        Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabDetail")
+        tabs.GetType().GetMethod("RaiseHeaderButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(tabs, {tabs.CustomHeaderButtons(0)})
+        Pick(screen, "btnOSS", "T9MPO")
+        Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
+        Assert.Equal({Item & " 4 T9MPO"}, Enumerable.Range(0, lines.RowCount).Select(Function(i) lines.GetRowCellValue(i, "ItemID") & " " & CDec(lines.GetRowCellValue(i, "QtyUM1")).ToString("0.##") & " " & CStr(lines.GetDataRow(i)("POMRowID"))))
+    End Sub
 End Class

@@ -244,7 +244,7 @@ BEGIN CALL IM_spRequireItem_Pick(SessionID, 'MO'); END //
 CREATE PROCEDURE IM_spRequireItem_SEO(IN SessionID VARCHAR(20), IN TransID VARCHAR(10), IN IsLoad BOOLEAN)
 BEGIN CALL IM_spRequireItem_Pick(SessionID, 'EO'); END //
 CREATE PROCEDURE IM_spRequireItem_OSS(IN SessionID VARCHAR(20), IN TransID VARCHAR(10), IN IsLoad BOOLEAN)
-BEGIN CALL IM_spRequireItem_Pick(SessionID, 'SO'); END //
+BEGIN CALL IM_spRequireItem_GPO(SessionID, IsLoad); END //
 
 -- The lines of document DataID (a requisition, a stock voucher or a transfer) as new lines of the requisition being entered.
 CREATE PROCEDURE IM_spRequireItem_IHR(IN DataID VARCHAR(20), IN EntryID VARCHAR(20), IN TransID2 VARCHAR(10))
