@@ -311,4 +311,61 @@ Public Class DMTests
         screen.Close()
     End Sub
 
+    ' A double-click on a report row's cell, as the user does.
+    Private Shared Sub DoubleClick(view As GridView, row As Integer, column As String)
+        GetType(GridView).GetMethod("OnRowCellClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(view,
+            {row, view.Columns.Cast(Of DevExpress.XtraGrid.Columns.GridColumn).Single(Function(c) c.Name = column), MouseButtons.Left, 2, Point.Empty})
+        Application.DoEvents()
+    End Sub
+
+    ' DM18's schedule shows the document's promised date; a double-click on it opens DM_frmDebtPrm, whose new date is saved.
+    <Fact>
+    Public Sub SchedulePromisedDateSavesFromItsDialog()
+        Clear()
+        Document(40)
+        Exec("UPDATE DM_tblDebtList SET RefDate = DebtDate WHERE DebtID = 'T7U'")
+        Exec("DELETE FROM DM_tblDebtPrm WHERE DebtID = 'T7U'")
+        AP_Shared.SetupDM.iPrmDay = 60
+        Dim screen = Session.Open("DM18")
+        Session.Find(Of AP_ucPrintListed)(screen, "AP_AcctListed1").Text = "131T7"
+        Session.Press(screen, "btnGrid")
+        Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   Dim f = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.Modal)
+                                   If f Is Nothing Then Return
+                                   timer.Stop()
+                                   Try
+                                       Session.Press(f, "btnEdit")
+                                       Session.Enter(f, "cldPrmDate", Today)
+                                       Session.Press(f, "btnSave")
+                                   Finally
+                                       If f.DialogResult = DialogResult.None Then f.DialogResult = DialogResult.Cancel
+                                   End Try
+                               End Sub
+        timer.Start()
+        DoubleClick(grid, 0, "PrmDate")
+        timer.Dispose()
+        Assert.Equal({Today.ToString("yyyy-MM-dd")}, Rows("SELECT DATE_FORMAT(PrmDate, '%Y-%m-%d') FROM DM_tblDebtPrm WHERE DebtID = 'T7U'"))
+        screen.Close()
+    End Sub
+
+    ' A double-click on a document of DM15 (debt by staff) opens that document's ledger (DM12) on it: the 10 days' payment.
+    <Fact>
+    Public Sub DebtByStaffOpensTheDocumentsLedger()
+        Clear()
+        Document(40)
+        Dim screen = Session.Open("DM15")
+        Session.Find(Of AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date1 = Today.AddDays(-10)
+        Session.Find(Of AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date2 = Today
+        Session.Find(Of AP_ucPrintListed)(screen, "AP_AcctListed1").Text = "131T7"
+        Session.Press(screen, "btnGrid")
+        DoubleClick(Session.Find(Of GridView)(screen, "dgbGrid"), 0, "RefID")
+        Dim ledger = screen.MdiParent.MdiChildren.OfType(Of DM_rptARDebtLedger).Single()
+        Dim grid = Session.Find(Of GridView)(ledger, "dgbGrid1")
+        Assert.Equal({"T7U/T7R"}, Enumerable.Range(0, grid.RowCount).Select(Function(i) grid.GetRowCellValue(i, "RefID") & "/" & grid.GetRowCellValue(i, "DocumentID")).ToArray())
+        ledger.Close()
+        screen.Close()
+    End Sub
+
 End Class
