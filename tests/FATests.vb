@@ -155,6 +155,30 @@ Public Class FATests
         screen.Close()
     End Sub
 
+    ' FA51's asset picker (F3 on AP_AssetListed1) lists the cards by asset code (CL_tblIDMap FL) and hands the pick back.
+    <Fact>
+    Public Sub DepreciationReport_AssetPickerListsTheCards_AndHandsThePickBack()
+        NewCard("TFA11", "TFA-11")
+        Dim screen = Session.Open("FA51")
+        Dim box = Session.Find(Of Control)(Session.Find(Of Control)(screen, "AP_AssetListed1"), "txtID")
+        Using picker As New Timer With {.Interval = 100}
+            AddHandler picker.Tick, Sub()
+                                        For Each f In Application.OpenForms.OfType(Of Welvotro.AP.AP_frmPrintListed)().Where(Function(x) x.Modal).ToArray()
+                                            Session.Find(Of JS_FindBar)(f, "JS_FindBar1").Find()
+                                            Dim list = Session.Find(Of GridView)(f, "dgvList")
+                                            For i = 0 To list.RowCount - 1
+                                                If "TFA-11".Equals(list.GetRowCellValue(i, "PrintID")) Then list.FocusedRowHandle = i : Session.Press(f, "btnSave")
+                                            Next
+                                            If f.Visible AndAlso f.DialogResult = DialogResult.None Then f.DialogResult = DialogResult.Cancel
+                                        Next
+                                    End Sub
+            picker.Start()
+            GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(box, {New KeyEventArgs(Keys.F3)})
+        End Using
+        Assert.Equal("TFA-11", box.Text)
+        screen.Close()
+    End Sub
+
     ' FA52: the lines before the period sum into one opening row; a liquidation in it takes the asset's figures off.
     <Fact>
     Public Sub CardLedger_SumsTheStartInOneRow_AndTakesALiquidationOff()
