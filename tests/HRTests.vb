@@ -34,6 +34,7 @@ Public Class HRTests
         Next
         Exec("DELETE FROM HR_tblEmpSalaryA WHERE RowID = 'THR1P'")
         Exec("DELETE FROM HR_tblMaternityDetail WHERE RowID = 'THR1P'")
+        Exec("DELETE FROM HT_tblShiftList WHERE ShiftID = 'THRS'")
         For Each t In {"Allowance", "AllowanceApply", "AllowanceGift"}
             Exec("DELETE FROM HR_tbl" & t & " WHERE AllowanceID IN ('THRA', 'THRG')")
         Next
@@ -101,6 +102,25 @@ Public Class HRTests
         Assert.Equal("HD-THR1", CStr(contracts.GetRowCellValue(0, "DocumentID")))
     End Sub
 
+    ' HRE's editor of the modes' list (Chế độ khác, from the tab's tools) offers the open day shifts in its shift column.
+    <Fact>
+    Public Sub EmpList_ModesEditorOffersTheShifts()
+        Employee()
+        Exec("INSERT IGNORE INTO HT_tblShiftList (ShiftID, ShiftName1, iShift) VALUES ('THRS', 'Ca HR', 1)")
+        Dim screen = Session.Open("HRE")
+        Dim list = Session.Find(Of GridView)(screen, "dgvList")
+        list.FocusedRowHandle = RowOf(list, "EmpID", Emp)
+        Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabDetail")
+        tabs.SelectedTabPage = Session.Find(Of DevExpress.XtraTab.XtraTabPage)(screen, "pageMode")
+        Application.DoEvents()
+        tabs.GetType().GetMethod("RaiseHeaderButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(tabs, {tabs.CustomHeaderButtons(0)})
+        Session.Press(screen, "btnListEdit")
+        Dim editor = screen.MdiParent.MdiChildren.OfType(Of HR_frmEmpModeE).Single()
+        Dim shifts = CType(CType(Session.Find(Of GridView)(editor, "dgvList").Columns("ShiftID").ColumnEdit, JS_SearchX).DataSource, DataTable)
+        editor.Close()
+        Assert.Contains("THRS", shifts.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("ShiftID"))))
+    End Sub
+
     ' HRE's bank import (Nhập ngân hàng) adds the sheet's account to the employee its EmpID names, shown on the bank tab.
     <Fact>
     Public Sub EmpList_BankImport_AddsTheSheetsAccountToItsEmployee()
@@ -151,6 +171,25 @@ Public Class HRTests
                                               Assert.True(CBool(kinds.GetRowCellValue(RowOf(kinds, "ApplyID", "A09"), "Selected")))
                                               Assert.False(CBool(kinds.GetRowCellValue(RowOf(kinds, "ApplyID", "A01"), "Selected")))
                                           End Sub, Sub() Session.Press(screen, "btnApply"))
+    End Sub
+
+    ' HRA's change of code (CL_frmReID) renames the allowance kind.
+    <Fact>
+    Public Sub Allowance_ChangeOfCodeRenamesTheKind()
+        Dispose()
+        Exec("INSERT INTO HR_tblAllowance (AllowanceID, AllowanceName1, BranchID, CalcID, MenuID) VALUES ('THRA', 'Phụ cấp', 'CN01', 'C01', 'HRA')")
+        Dim screen = Session.Open("HRA")
+        Dim list = Session.Find(Of GridView)(screen, "dgvList")
+        list.FocusedRowHandle = RowOf(list, "AllowanceID", "THRA")
+        Application.DoEvents()
+        OnDialog(Of Welvotro.AP.CL_frmReID)(Sub(f)
+                                               Session.Enter(f, "txtID2", "THRG")
+                                               Session.Press(f, "btnSave")
+                                               ' A refused rename leaves the dialog editing, which closes on no Cancel.
+                                               If f.DialogResult = DialogResult.None Then f.DialogResult = DialogResult.Abort
+                                           End Sub, Sub() Session.Press(screen, "btnID"))
+        Assert.Equal("THRG", Session.Find(Of Control)(screen, "txtAllowanceID").Text)
+        Assert.Equal(1, Rows("SELECT * FROM HR_tblAllowance WHERE AllowanceID = 'THRG'").Rows.Count)
     End Sub
 
     ' HRG lists only the allowances added under it, and of its gifts one is the default.

@@ -82,7 +82,7 @@ Public Class HR_frmEmpModeE
         Call New AP_cmbSystemList With {.ComboX = cmbShiftID, .FilterID = "TimeID"}.DataLoad
 
         Dim slkShiftID As JS_SearchX = TryCast(dgvList.Columns("ShiftID").ColumnEdit, JS_SearchX)
-        Call New HT_slkShiftList With {.SearchX = slkShiftID, .Where = " WHERE ((IsLocked=0) AND (iShift IN (1,5))"}.DataLoad
+        Call New HT_slkShiftList With {.SearchX = slkShiftID, .Where = " WHERE ((IsLocked=0) AND (iShift IN (1,5)))"}.DataLoad
 
         Call New AD_cmbPeriodList With {
             .Combo = cmbPeriodID, .iRange = 2, .iPeriodic = 1

@@ -1,2 +1,3 @@
--- Start-up rows: the employee list in CL_tblIDMap, which the employee picker (HR_cmbEmpList.ShowFind, AP_frmPrintListed's 'HRE') reads.
-INSERT INTO CL_tblIDMap (CLID, TblName, KeyName, NameCol) VALUES ('HRE', 'HR_vwEmpPrint', 'EmpID', 'EmpName');
+-- Start-up rows: the employee list in CL_tblIDMap, which the employee picker (HR_cmbEmpList.ShowFind, AP_frmPrintListed's 'HRE') reads;
+-- the allowance kinds, which HRA's change of code (CL_frmReID) renames.
+INSERT INTO CL_tblIDMap (CLID, TblName, KeyName, NameCol) VALUES ('HRE', 'HR_vwEmpPrint', 'EmpID', 'EmpName'), ('HRA', 'HR_tblAllowance', 'AllowanceID', 'AllowanceName1');
