@@ -590,4 +590,46 @@ Public Class HTTests
                                                  End Sub, Sub() box.PerformClick(box.Properties.Buttons(0)))
         Assert.Equal("HTT1", box.Text)
     End Sub
+    ' HTV's fill from the machine (btnSet): the machine's day for HTT2 comes in and the grid's line for HTT1, a day the machine has none of, stays.
+    <Fact>
+    Public Sub TimeVertFill_TakesTheMachinesDaysAndKeepsTheGridsOtherLines()
+        Rows()
+        Exec("INSERT INTO HT_tblMachineWork (EmpRowID, WorkDate, ShiftID, WorkHour) VALUES ('HTT2', '" & Day1.ToString("yyyy-MM-dd") & "', 'HTT8', 7)")
+        Dim sc = Session.Open("HTV")
+        Session.Press(sc, "btnAdd")
+        Session.Enter(sc, "slkDepartID", "HTTD")
+        Dim sheet = Session.Find(Of HT.HT_clsTimeVert)(sc, "List")
+        With sheet.EmpNew()
+            .Item("EmpRowID") = "HTT1" : .Item("WorkDate") = Day1 : .Item("ShiftID") = "HTT8" : .Item("WorkHour1") = 8D
+        End With
+        Click(sc, "btnSet")
+        Assert.Equal("HTT1:8.00,HTT2:7.00", String.Join(",", sheet.EmpData.Rows.Cast(Of DataRow)().Select(Function(r) r("EmpRowID") & ":" & r("WorkHour1"))))
+    End Sub
+
+    ' The item and series pickers of HT22 and HT21 add a line for what is picked and keep the lines the grid holds.
+    <Fact>
+    Public Sub PiecePickers_AddTheItemsAndSeriesPickedToTheGridsLines()
+        Rows()
+        Exec("INSERT INTO CL_tblItemList (ItemID, ItemName1, SeriesID) VALUES ('HTTI', 'Hàng thử', 'HTTS') ON DUPLICATE KEY UPDATE IsLocked = 0, iItem = 0")
+        Exec("INSERT INTO CL_tblItemSeries (SeriesID, SeriesName1) VALUES ('HTTS', 'Dòng thử') ON DUPLICATE KEY UPDATE IsLocked = 0")
+        For Each code In {"HT22", "HT21"}
+            Dim sc = Session.Open(code)
+            Session.Press(sc, "btnAdd")
+            Session.Enter(sc, "slkDepartID", "HTTD")
+            OnDialog(Of Welvotro.AP.AP_frmItemMulti)(Sub(f)
+                                                         Session.Find(Of JS_FindBar)(f, "JS_FindBar1").Find()
+                                                         Dim list = Session.Find(Of GridView)(f, "dgvList")
+                                                         list.SelectRow(Enumerable.Range(0, list.RowCount).Single(Function(i) CStr(list.GetRowCellValue(i, "PrintID")) = "HTTI"))
+                                                         Session.Press(f, "btnSave")
+                                                     End Sub, Sub() Click(sc, "btnItem"))
+            OnDialog(Of Welvotro.AP.AP_frmPrintList)(Sub(f)
+                                                         Session.Find(Of JS_FindBar)(f, "JS_FindBar1").Find()
+                                                         Dim list = Session.Find(Of GridView)(f, "dgvList")
+                                                         list.SelectRow(Enumerable.Range(0, list.RowCount).Single(Function(i) CStr(list.GetRowCellValue(i, "PrintID")) = "HTTS"))
+                                                         Session.Press(f, "btnSave")
+                                                     End Sub, Sub() Click(sc, "btnSeries"))
+            Dim lines = CType(CallByName(Session.Find(Of Object)(sc, "List"), "DetailData", CallType.Get), DataTable)
+            Assert.Equal(code & ":HTTS/,HTTS/HTTI", code & ":" & String.Join(",", lines.Rows.Cast(Of DataRow)().Select(Function(r) r("SeriesID") & "/" & r("ItemID")).OrderBy(Function(x) x)))
+        Next
+    End Sub
 End Class

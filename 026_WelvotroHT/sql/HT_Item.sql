@@ -208,14 +208,18 @@ BEGIN
             IFNULL(QtyUM, 0), IFNULL(Remark, ''));
 END //
 
--- The employees picked under SessionID (CZ_tblSelectedList), a blank line each on Date1.
+-- The lines staged under SessionID, then a blank line on Date1 for each item (IsItem) or series picked under SessionID (CZ_tblSelectedList).
 CREATE PROCEDURE HT_spItemVertDetail_Get(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN IsItem BOOLEAN)
 BEGIN
     DROP TEMPORARY TABLE IF EXISTS HT_tmpItem;
     CREATE TEMPORARY TABLE HT_tmpItem AS
-    SELECT 0 AS RowID, e.EmpRowID, Date1 AS WorkDate, '' AS MachineID, '' AS SeriesID, '' AS ItemID, '' AS StepID, '' AS UMID, CAST(0 AS DECIMAL(18,4)) AS QtyUM,
-           CAST(0 AS DECIMAL(18,4)) AS Price1, CAST(0 AS DECIMAL(18,4)) AS Price2, CAST(0 AS DECIMAL(18,4)) AS Price3, FALSE AS IsNoTime, FALSE AS IsNorm, '' AS Remark
-      FROM CZ_tblSelectedList z JOIN HR_tblEmpList e ON e.EmpRowID = z.MRowID WHERE z.SessionID = SessionID;
+    SELECT d.RowID, d.EmpRowID, d.WorkDate, d.MachineID, d.SeriesID, d.ItemID, d.StepID, d.UMID, d.QtyUM, d.Price1, d.Price2, d.Price3, d.IsNoTime, d.IsNorm, d.Remark
+      FROM HT_tblItemDetail d WHERE d.SessionID = SessionID AND d.MRowID = ''
+    UNION ALL
+    SELECT 0, '', Date1, '', IF(IsItem, IFNULL(i.SeriesID, ''), z.EntryID), IF(IsItem, z.EntryID, ''), '', IFNULL(IF(IsItem, i.UMID, s.UMID), ''), 0, 0, 0, 0, FALSE, FALSE, ''
+      FROM CZ_tblSelectedList z LEFT JOIN CL_tblItemList i ON i.ItemID = z.EntryID LEFT JOIN CL_tblItemSeries s ON s.SeriesID = z.EntryID
+     WHERE z.SessionID = SessionID;
+    DELETE d FROM HT_tblItemDetail d WHERE d.SessionID = SessionID AND d.MRowID = '';
     CALL HT_spItem_Out();
 END //
 
@@ -368,8 +372,15 @@ CREATE PROCEDURE HT_spItemHoriDetail_Get(IN SessionID VARCHAR(20), IN IsItem BOO
 BEGIN
     DROP TEMPORARY TABLE IF EXISTS HT_tmpItem;
     CREATE TEMPORARY TABLE HT_tmpItem AS
-    SELECT e.EmpRowID, CAST(NULL AS DATE) AS WorkDate, '' AS MachineID, '' AS SeriesID, '' AS ItemID, '' AS StepID, '' AS UMID, CAST(0 AS DECIMAL(18,4)) AS QtyUM
-      FROM CZ_tblSelectedList z JOIN HR_tblEmpList e ON e.EmpRowID = z.MRowID WHERE z.SessionID = SessionID;
+    WITH RECURSIVE n (i) AS (SELECT 1 UNION ALL SELECT n.i + 1 FROM n WHERE n.i < 31)
+    SELECT h.EmpRowID, DATE '2000-01-01' + INTERVAL n.i - 1 DAY AS WorkDate, h.MachineID, h.SeriesID, h.ItemID, h.StepID, h.UMID,
+           CAST(IFNULL(JSON_VALUE(h.Days, CONCAT('$[', n.i - 1, ']')), 0) AS DECIMAL(18,4)) AS QtyUM
+      FROM HT_tblItemHoriStage h JOIN n WHERE h.SessionID = SessionID
+    UNION ALL
+    SELECT '', NULL, '', IF(IsItem, IFNULL(i.SeriesID, ''), z.EntryID), IF(IsItem, z.EntryID, ''), '', IFNULL(IF(IsItem, i.UMID, s.UMID), ''), 0
+      FROM CZ_tblSelectedList z LEFT JOIN CL_tblItemList i ON i.ItemID = z.EntryID LEFT JOIN CL_tblItemSeries s ON s.SeriesID = z.EntryID
+     WHERE z.SessionID = SessionID;
+    DELETE h FROM HT_tblItemHoriStage h WHERE h.SessionID = SessionID;
     CALL HT_spItemHori_Out();
 END //
 

@@ -158,7 +158,8 @@ BEGIN
     DROP TEMPORARY TABLE IF EXISTS HR_tmpEmp;
 END //
 
--- The lines that the machine's scans gave (HT39: HT_tblMachineWork) for the sheet's department in the range.
+-- The lines that the machine's scans gave (HT39: HT_tblMachineWork) for the sheet's department in the range, and the grid's lines staged under
+-- SessionID for the employee's days that the machine has none of.
 CREATE PROCEDURE HT_spTimeVertDetail_Set(IN SessionID VARCHAR(20), IN MRowID VARCHAR(20), IN Date1 DATE, IN Date2 DATE)
 BEGIN
     DECLARE vDepart VARCHAR(50) DEFAULT IFNULL((SELECT t.DepartID FROM HT_tblTime t WHERE t.MRowID = MRowID), '');
@@ -175,6 +176,12 @@ BEGIN
            FALSE AS IsDelMT, '' AS HalfID, 1 AS iWork, '' AS Remark
       FROM HT_tblMachineWork w JOIN HR_tmpEmp t ON t.EmpRowID = w.EmpRowID
      WHERE w.WorkDate BETWEEN Date1 AND Date2 AND (vDepart = '' OR t.DepartID3 = vDepart);
+    INSERT INTO HT_tmpDetail
+    SELECT 0, d.EmpRowID, d.ShiftID, d.WorkDate, d.WorkHour1, d.WorkHour2, d.WorkHourT1, d.WorkHourT2, d.WorkHourN1, d.WorkHourN2, d.IsDelMT, d.HalfID, d.iWork, d.Remark
+      FROM HT_tblTimeDetail d WHERE d.SessionID = SessionID AND d.MRowID = ''
+       AND NOT EXISTS (SELECT 1 FROM HT_tblMachineWork w JOIN HR_tmpEmp t ON t.EmpRowID = w.EmpRowID
+                        WHERE w.EmpRowID = d.EmpRowID AND w.WorkDate = d.WorkDate AND (vDepart = '' OR t.DepartID3 = vDepart));
+    DELETE d FROM HT_tblTimeDetail d WHERE d.SessionID = SessionID AND d.MRowID = '';
     DROP TEMPORARY TABLE IF EXISTS HR_tmpEmp;
     CALL HT_spTimeDetail_Out();
 END //
