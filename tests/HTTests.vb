@@ -590,9 +590,9 @@ Public Class HTTests
                                                  End Sub, Sub() box.PerformClick(box.Properties.Buttons(0)))
         Assert.Equal("HTT1", box.Text)
     End Sub
-    ' HTV's fill from the machine (btnSet): the machine's day for HTT2 comes in and the grid's line for HTT1, a day the machine has none of, stays.
+    ' HTV's and HTH's fill from the machine (btnSet): the machine's day for HTT2 comes in and the grid's line for HTT1, a day the machine has none of, stays.
     <Fact>
-    Public Sub TimeVertFill_TakesTheMachinesDaysAndKeepsTheGridsOtherLines()
+    Public Sub TimeSheetFills_TakeTheMachinesDaysAndKeepTheGridsOtherLines()
         Rows()
         Exec("INSERT INTO HT_tblMachineWork (EmpRowID, WorkDate, ShiftID, WorkHour) VALUES ('HTT2', '" & Day1.ToString("yyyy-MM-dd") & "', 'HTT8', 7)")
         Dim sc = Session.Open("HTV")
@@ -604,6 +604,15 @@ Public Class HTTests
         End With
         Click(sc, "btnSet")
         Assert.Equal("HTT1:8.00,HTT2:7.00", String.Join(",", sheet.EmpData.Rows.Cast(Of DataRow)().Select(Function(r) r("EmpRowID") & ":" & r("WorkHour1"))))
+        sc = Session.Open("HTH")
+        Session.Press(sc, "btnAdd")
+        Session.Enter(sc, "slkDepartID", "HTTD")
+        Dim hori = Session.Find(Of HT.HT_clsTimeHori)(sc, "List")
+        With hori.DetailNew()
+            .Item("EmpRowID") = "HTT1" : .Item("ShiftID") = "HTT8" : .Item("TimeID") = "TG" : .Item("Day02") = 8D
+        End With
+        Click(sc, "btnSet")
+        Assert.Equal("HTT1:0.00+8.00,HTT2:7.00+0.00", String.Join(",", hori.DetailData.Rows.Cast(Of DataRow)().Select(Function(r) r("EmpRowID") & ":" & r("Day01") & "+" & r("Day02"))))
     End Sub
 
     ' The item and series pickers of HT22 and HT21 add a line for what is picked and keep the lines the grid holds.

@@ -433,7 +433,7 @@ BEGIN
     CALL HT_spTimeHori_Out();
 END //
 
--- The machine's lines (HT39) of the range, by day columns.
+-- The machine's lines (HT39) of the range, and the grid's lines staged under SessionID for the employee's days the machine has none of, by day columns.
 CREATE PROCEDURE HT_spTimeHoriDetail_Set(IN SessionID VARCHAR(20), IN MRowID VARCHAR(20), IN Date1 DATE, IN Date2 DATE)
 BEGIN
     DECLARE vDepart VARCHAR(50) DEFAULT IFNULL((SELECT t.DepartID FROM HT_tblTime t WHERE t.MRowID = MRowID), '');
@@ -446,6 +446,16 @@ BEGIN
       FROM HT_tblMachineWork w
      WHERE w.WorkDate BETWEEN Date1 AND Date2
        AND (vDepart = '' OR EXISTS (SELECT 1 FROM HR_tblEmpJob j WHERE j.EmpRowID = w.EmpRowID AND j.DepartID = vDepart));
+    INSERT INTO HT_tmpDetail
+    SELECT g.EmpRowID, g.ShiftID, g.WorkDate, IF(g.TimeID = 'TG', g.V, 0), IF(g.TimeID = 'SP', g.V, 0), IF(g.TimeID = 'T1', g.V, 0), IF(g.TimeID = 'T2', g.V, 0),
+           IF(g.TimeID = 'N1', g.V, 0), IF(g.TimeID = 'N2', g.V, 0)
+      FROM (SELECT h.EmpRowID, h.ShiftID, h.TimeID, Date1 + INTERVAL n.i DAY AS WorkDate,
+                   CAST(IFNULL(JSON_VALUE(h.Days, CONCAT('$[', DAY(Date1 + INTERVAL n.i DAY) - 1, ']')), 0) AS DECIMAL(18,2)) AS V
+              FROM HT_tblTimeHoriStage h JOIN (WITH RECURSIVE r (i) AS (SELECT 0 UNION ALL SELECT r.i + 1 FROM r WHERE r.i < DATEDIFF(Date2, Date1)) SELECT r.i FROM r) n
+             WHERE h.SessionID = SessionID) g
+     WHERE NOT EXISTS (SELECT 1 FROM HT_tblMachineWork w WHERE w.EmpRowID = g.EmpRowID AND w.WorkDate = g.WorkDate
+                          AND (vDepart = '' OR EXISTS (SELECT 1 FROM HR_tblEmpJob j WHERE j.EmpRowID = w.EmpRowID AND j.DepartID = vDepart)));
+    DELETE h FROM HT_tblTimeHoriStage h WHERE h.SessionID = SessionID;
     CALL HT_spTimeHori_Out();
 END //
 
