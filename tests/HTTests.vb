@@ -641,4 +641,19 @@ Public Class HTTests
             Assert.Equal(code & ":HTTS/,HTTS/HTTI", code & ":" & String.Join(",", lines.Rows.Cast(Of DataRow)().Select(Function(r) r("SeriesID") & "/" & r("ItemID")).OrderBy(Function(x) x)))
         Next
     End Sub
+    ' HT25's shift picker lists the shifts in use (HT41) and the one picked comes onto the sheet's shifts with its name.
+    <Fact>
+    Public Sub ItemGroup2ShiftPicker_PutsThePickedShiftOnTheSheet()
+        Rows()
+        Dim sc = Session.Open("HT25")
+        Session.Press(sc, "btnAdd")
+        Session.Enter(sc, "slkDepartID", "HTTD") : Session.Enter(sc, "cmbPeriodID", JS_PeriodID)
+        OnDialog(Of Welvotro.AP.AP_frmPrintList)(Sub(f)
+                                                     Session.Find(Of JS_FindBar)(f, "JS_FindBar1").Find()
+                                                     Dim list = Session.Find(Of GridView)(f, "dgvList")
+                                                     list.SelectRow(Enumerable.Range(0, list.RowCount).Single(Function(i) CStr(list.GetRowCellValue(i, "PrintID")) = "HTT8"))
+                                                     Session.Press(f, "btnSave")
+                                                 End Sub, Sub() Click(sc, "btnShift"))
+        Assert.Equal("HTT8:Ca hành chính", String.Join(",", Session.Find(Of HT.HT_clsItemGroup)(sc, "List").ShiftData.Rows.Cast(Of DataRow)().Select(Function(r) r("ShiftID") & ":" & r("ShiftName1"))))
+    End Sub
 End Class

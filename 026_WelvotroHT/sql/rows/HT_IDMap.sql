@@ -1,0 +1,2 @@
+-- Start-up rows: the table, key and name column of the shift list that HT25's shift picker (AP_frmPrintList, FilterID HT41) offers.
+INSERT INTO CL_tblIDMap (CLID, TblName, KeyName, NameCol) VALUES ('HT41', 'HT_tblShiftList', 'ShiftID', 'ShiftName1');
