@@ -506,4 +506,40 @@ Public Class GATests
         Assert.Equal({"06 70"}, amounts(2))
         Assert.Equal({"31 70"}, amounts(1))
     End Sub
+
+    ' The voucher's loan interest fill (btnInter): the run's lines replace the voucher's and save with it, the fill giving every
+    ' column of a line that the save reads.
+    <Fact>
+    Public Sub InterestFill_TheRunsLinesSaveWithTheVoucher()
+        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('TGI1', 'Chi phí lãi', 9), ('TGI2', 'Phải trả lãi', 9)")
+        Exec("DELETE FROM DM_tblInterestDetail WHERE MRowID = 'TGI-1'")
+        Exec("DELETE FROM DM_tblInterest WHERE MRowID = 'TGI-1'")
+        Exec("DELETE FROM GA_tblEntry WHERE SysID = 'TGI-1'")
+        Exec("INSERT INTO DM_tblInterest (MRowID, DebtAcctID, ExpAcctID, Memo1) VALUES ('TGI-1', 'TGI2', 'TGI1', 'Lãi thử')")
+        Exec("INSERT INTO DM_tblInterestDetail (MRowID, InterAmt) VALUES ('TGI-1', 500)")
+        Dim screen = Session.Open("GJ")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "txtMemo1", "Lãi vay thử")
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   Dim f = Application.OpenForms.OfType(Of GA.GA_frmEntryInter).FirstOrDefault(Function(x) x.Modal AndAlso x.Visible)
+                                   If f Is Nothing Then Return
+                                   timer.Stop()
+                                   Try
+                                       Session.Enter(f, "txtMRowID", "TGI-1")
+                                       Session.Press(f, "btnPrint")
+                                   Finally
+                                       If f.DialogResult = DialogResult.None Then f.DialogResult = DialogResult.Cancel
+                                   End Try
+                               End Sub
+        timer.Start()
+        Dim inter = CType(screen.GetType().GetProperty("btnInter", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(screen), Control)
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(inter, {EventArgs.Empty})
+        timer.Dispose()
+        Using Session.Answer(DialogResult.Cancel)
+            Session.Press(screen, "btnSave")
+        End Using
+        Assert.Equal({"TGI1 500", "TGI2 -500"}, Rows("SELECT CONCAT(d.AccountID, ' ', CAST(d.Debit - d.Credit AS SIGNED)) FROM GA_tblEntryDetail d " &
+                                                   "JOIN GA_tblEntry e ON e.MRowID = d.MRowID WHERE e.SysID = 'TGI-1' ORDER BY d.iRow"))
+    End Sub
 End Class

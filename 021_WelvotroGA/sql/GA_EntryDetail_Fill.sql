@@ -1,6 +1,6 @@
 -- The journal lines that the voucher's tools fill in (GA_clsEntry): the payroll of a period (HRMLoad), a loan interest run
--- (InterLoad) and an Excel sheet (DetailExcel); the same columns as GA_spEntryDetail_Debt's, each debit with its credit on one
--- OffsetID.
+-- (InterLoad) and an Excel sheet (DetailExcel), each debit with its credit on one OffsetID; each replaces the screen's lines, so
+-- it returns every column the save (DetailSave) and the line grids read, as GA_spEntryDetail_Load does.
 DELIMITER //
 
 -- The payroll of PeriodID (HS_tblSalary) of the employees whose job at the period's end is in BranchID, by department (DepartID, the
@@ -43,6 +43,7 @@ BEGIN
     SELECT '' AS RowID, '' AS MRowID, y.AccountID, IFNULL(a.AccountName1, '') AS AccountName1, IFNULL(a.iAccount, 9) AS iAccount,
            y.Debit, y.Credit, y.Debit + y.Credit AS OrglAmt, y.DebtObjID, IFNULL(o.ObjectName1, '') AS DebtObjName, '' AS DebtID, '' AS RefID,
            'VND' AS OrglID, 1 AS OrglRate, '' AS ProjID, '' AS JobID, '' AS CostID, y.Remark1, y.OffsetID,
+           '' AS JobName1, '' AS CostName1, '' AS Remark2, '' AS VatID, '' AS VatAcctID, 0.0 AS BaseAmtBefVat, 0.0 AS BaseAmtVat, 0.0 AS BaseAmtAftVat, '' AS InvName, '' AS InvAddr, '' AS InvForm, '' AS InvSeri, '' AS InvNo, CAST(NULL AS DATE) AS InvDate, '' AS InvCode, '' AS InvRemark, '' AS InvMode, 0 AS InvRank, 0 AS IsImpInv, '' AS CFID, '' AS BankRowID, '' AS PRDRowID, '' AS PRMRowID,
            ROW_NUMBER() OVER (ORDER BY y.OffsetID, y.Credit, y.DebtObjID) AS iRow, 0 AS iLocked
       FROM GA_tmpHRMLine y
       LEFT JOIN CL_tblAccountList a ON a.AccountID = y.AccountID
@@ -61,6 +62,7 @@ BEGIN
     SELECT '' AS RowID, '' AS MRowID, y.AccountID, IFNULL(a.AccountName1, '') AS AccountName1, IFNULL(a.iAccount, 9) AS iAccount,
            y.Debit, y.Credit, y.Debit + y.Credit AS OrglAmt, y.DebtObjID, IFNULL(o.ObjectName1, '') AS DebtObjName, y.DebtID, y.RefID,
            'VND' AS OrglID, 1 AS OrglRate, y.ProjID, '' AS JobID, '' AS CostID, y.Remark1, y.OffsetID,
+           '' AS JobName1, '' AS CostName1, '' AS Remark2, '' AS VatID, '' AS VatAcctID, 0.0 AS BaseAmtBefVat, 0.0 AS BaseAmtVat, 0.0 AS BaseAmtAftVat, '' AS InvName, '' AS InvAddr, '' AS InvForm, '' AS InvSeri, '' AS InvNo, CAST(NULL AS DATE) AS InvDate, '' AS InvCode, '' AS InvRemark, '' AS InvMode, 0 AS InvRank, 0 AS IsImpInv, '' AS CFID, '' AS BankRowID, '' AS PRDRowID, '' AS PRMRowID,
            ROW_NUMBER() OVER (ORDER BY y.OffsetID, y.Side) AS iRow, 0 AS iLocked
       FROM (SELECT CAST(d.iRowID AS CHAR) AS OffsetID, k.Side,
                    CASE k.Side WHEN 1 THEN i.ExpAcctID WHEN 2 THEN IFNULL(l.DebtAcctID, i.DebtAcctID) ELSE i.TaxAcctID END AS AccountID,
@@ -87,6 +89,7 @@ BEGIN
         'CAST(IFNULL(s.Debit, 0) AS DECIMAL(18,4)) + CAST(IFNULL(s.Credit, 0) AS DECIMAL(18,4)) AS OrglAmt, IFNULL(s.DebtObjID, '''') AS DebtObjID, ',
         'IFNULL(o.ObjectName1, '''') AS DebtObjName, '''' AS DebtID, '''' AS RefID, ''VND'' AS OrglID, 1 AS OrglRate, IFNULL(s.ProjID, '''') AS ProjID, ',
         'IFNULL(s.JobID, '''') AS JobID, IFNULL(s.CostID, '''') AS CostID, IFNULL(s.Remark1, '''') AS Remark1, ',
+        ''''' AS JobName1, '''' AS CostName1, '''' AS Remark2, '''' AS VatID, '''' AS VatAcctID, 0.0 AS BaseAmtBefVat, 0.0 AS BaseAmtVat, 0.0 AS BaseAmtAftVat, '''' AS InvName, '''' AS InvAddr, '''' AS InvForm, '''' AS InvSeri, '''' AS InvNo, CAST(NULL AS DATE) AS InvDate, '''' AS InvCode, '''' AS InvRemark, '''' AS InvMode, 0 AS InvRank, 0 AS IsImpInv, '''' AS CFID, '''' AS BankRowID, '''' AS PRDRowID, '''' AS PRMRowID, ',
         'IFNULL(NULLIF(CAST(s.OffsetID AS CHAR), ''''), ''1'') AS OffsetID, ROW_NUMBER() OVER () AS iRow, 0 AS iLocked FROM `',
         REPLACE(CONCAT('z', IFNULL(OutputName, ''), '_GA_tmpEntryDetail'), '`', '``'), '` s ',
         'LEFT JOIN CL_tblAccountList a ON a.AccountID = s.AccountID LEFT JOIN CL_tblObjectList o ON o.ObjectID = s.DebtObjID ',
