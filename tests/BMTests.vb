@@ -78,21 +78,6 @@ Public Class BMTests
         Assert.Equal("BMTK=1500000 BMTL=70000", values)
     End Sub
 
-    ' The lines that a print preview (FR_frmMaster) shows, as one text.
-    Private Shared Function Printed() As String
-        Dim preview = Application.OpenForms.OfType(Of Welvotro.FR.FR_frmMaster).Last()
-        Dim texts As New List(Of String)
-        Dim walk As Action(Of Control) = Sub(c)
-                                             If TypeOf c Is DataGridView Then texts.AddRange(CType(c, DataGridView).Rows.Cast(Of DataGridViewRow).SelectMany(Function(r) r.Cells.Cast(Of DataGridViewCell).Select(Function(x) CStr(If(x.FormattedValue, "")))))
-                                             If TypeOf c Is Label Then texts.Add(c.Text)
-                                             For Each child As Control In c.Controls
-                                                 walk(child)
-                                             Next
-                                         End Sub
-        walk(preview)
-        Return String.Join(" ", texts)
-    End Function
-
     ' BMC: the types button fills a new plan's lines; a payment's amount above nought is refused, below nought saved; reopened with
     ' the types' names, and printed.
     <Fact>
@@ -124,7 +109,7 @@ Public Class BMTests
         Dim reopened = Session.Find(Of GridView)(screen, "dgvDetail")
         Assert.Equal("Thu bán hàng|Thu nhập Chi lương|Chi phí", String.Join(" ", Enumerable.Range(0, reopened.RowCount).Select(Function(i) reopened.GetRowCellValue(i, "PRTypeName1") & "|" & reopened.GetRowCellValue(i, "iPRTypeText"))))
         Session.Press(screen, "btnPrint")
-        Assert.Contains("Chi lương", Printed())
+        Assert.Contains("Chi lương", String.Join(" ", Session.Printed(Application.OpenForms.OfType(Of Welvotro.FR.FR_frmMaster).Last())))
     End Sub
 
     ' BM62: an item's plan of 1,000,000 against an order of 400,000 dated in the period and due the month after, and an invoice of
@@ -157,7 +142,7 @@ Public Class BMTests
         Session.Press(screen, "btnGrid")
         Assert.Equal("1000000 0 250000 1000000 750000", row())
         Session.Press(screen, "btnPrint")
-        Assert.Contains("Hàng thử", Printed())
+        Assert.Contains("Hàng thử", String.Join(" ", Session.Printed(Application.OpenForms.OfType(Of Welvotro.FR.FR_frmMaster).Last())))
     End Sub
 
     ' BM64: a payment type's plan of -90 against a payment voucher of 70 and a receipt entry with no voucher, whose debits (30) count.
@@ -204,7 +189,7 @@ Public Class BMTests
         Assert.Equal("Chi phí bằng tiền khác", reopened.GetRowCellValue(i, "AcctName"))
         Assert.Equal(800000D, CDec(reopened.GetRowCellValue(i, "BudgetAmt")))
         Session.Press(screen, "btnPrint")
-        Assert.Contains("Chi phí bằng tiền khác", Printed())
+        Assert.Contains("Chi phí bằng tiền khác", String.Join(" ", Session.Printed(Application.OpenForms.OfType(Of Welvotro.FR.FR_frmMaster).Last())))
     End Sub
 
     ' BM65: the plan's account against the entries' debits less credits on it (an account no plan names stays out); a project
@@ -289,7 +274,7 @@ Public Class BMTests
         Dim reopened = Session.Find(Of GridView)(screen, "dgvDetail")
         Assert.Equal("BMTP Hàng mua thử BMTU 12", String.Join(" ", {"DetailID", "DetailName", "UMID", "BudgetQty"}.Select(Function(c) CStr(reopened.GetRowCellValue(0, c)).Replace(".0000", ""))))
         Session.Press(screen, "btnPrint")
-        Assert.Contains("Hàng mua thử", Printed())
+        Assert.Contains("Hàng mua thử", String.Join(" ", Session.Printed(Application.OpenForms.OfType(Of Welvotro.FR.FR_frmMaster).Last())))
     End Sub
 
     ' A period holds one purchase plan of an apply-to code: a copy of the plan is refused in its own period and, moved to the next

@@ -268,15 +268,7 @@ Public Class CBTests
         Session.Press(screen, "btnPrint")
         Dim preview = screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Last()
         Assert.Equal(code, preview.ParaFR.ReportID)
-        Dim lines As New List(Of String)
-        Dim walk As Action(Of Control) = Sub(c)
-                                             If TypeOf c Is DataGridView Then lines.AddRange(CType(c, DataGridView).Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join(" ", r.Cells.Cast(Of DataGridViewCell).Select(Function(x) CStr(If(x.FormattedValue, ""))))))
-                                             For Each child As Control In c.Controls
-                                                 walk(child)
-                                             Next
-                                         End Sub
-        walk(preview)
-        Assert.Single(lines, Function(l) (" " & l).Contains(" " & key & " ") AndAlso l.EndsWith(" " & amounts))
+        Assert.Single(Session.Printed(preview), Function(l) (" " & l).Contains(" " & key & " ") AndAlso l.EndsWith(" " & amounts))
     End Sub
 
     ' A receipt of 100 USD booked at 23,000; revalued at the rate entered, the difference is a receipt (gain) or a payment (loss).

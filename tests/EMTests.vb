@@ -135,12 +135,9 @@ Public Class EMTests
 
         ' Its print previews the same rows.
         Session.Press(screen, "btnPrint")
-        Dim preview = Session.Find(Of Control)(screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single(), "prcFastReport")
-        Dim all As Func(Of Control, IEnumerable(Of Control)) = Nothing
-        all = Function(c) c.Controls.Cast(Of Control).SelectMany(Function(x) all(x)).Concat({c})
-        Dim cells = all(preview).OfType(Of DataGridView).SelectMany(Function(g) g.Rows.Cast(Of DataGridViewRow)).SelectMany(Function(r) r.Cells.Cast(Of DataGridViewCell)).Select(Function(c) CStr(If(c.FormattedValue, ""))).ToList()
-        Assert.Equal(2, cells.Where(Function(c) c = "T9R1").Count())
-        Assert.Contains("T9LO", cells)
+        Dim lines = Session.Printed(screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single())
+        Assert.Equal(2, lines.Count(Function(l) l.Split(" "c).Contains("T9R1")))
+        Assert.Contains(lines, Function(l) l.Split(" "c).Contains("T9LO"))
     End Sub
 
     ''' <summary>A report of EM_rptMaster's screen run for Date1..Date2: the rows it wrote where its pivot and print read them.</summary>

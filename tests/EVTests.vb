@@ -146,7 +146,7 @@ Public Class EVTests
         Exec("INSERT INTO EV_tblInvoice (EVMRowID, GAMRowID, BranchID, InvForm, InvSeri, InvNo, InvDate, InvStatus) VALUES ('" & voucher & "', '" & voucher & "', '" & JS_BranchID & "', '1', '" & Seri & "', 5, CURDATE(), 1)")
         Dim screen = Session.Open("EV39")
         Session.Press(screen, "btnPrint")
-        Assert.Contains(Seri, PreviewText(Application.OpenForms.OfType(Of FR.FR_frmMaster).Last()))
+        Assert.Contains(Seri, String.Join(" ", Session.Printed(Application.OpenForms.OfType(Of FR.FR_frmMaster).Last())))
         Dim pivot = IO.Path.Combine(IO.Path.GetTempPath(), "EV_rptInvoiceList.xlsx")
         IO.File.Delete(pivot)
         Session.Press(screen, "btnPivot")
@@ -158,7 +158,7 @@ Public Class EVTests
         Distribution("EVD" & Seri.Substring(1, 4), 1, 9)
         Dim voucher = NewVoucher()
         Issue(Of EV_prtInvoicePub)(voucher, "EV1")
-        Dim text = PreviewText(Application.OpenForms.OfType(Of FR.FR_frmMaster).Last())
+        Dim text = String.Join(" ", Session.Printed(Application.OpenForms.OfType(Of FR.FR_frmMaster).Last()))
         Assert.Contains("Hàng bán", text)
         Assert.Contains("Ký hiệu " & Seri, text)
         Assert.Matches("Tổng cộng tiền thanh toán: 1[.,]?100", text)
@@ -198,22 +198,6 @@ Public Class EVTests
     End Sub
 
 #Region "Helpers"
-    ''' <summary>Every text and cell that the report's preview shows.</summary>
-    Private Shared Function PreviewText(screen As Form) As String
-        Dim texts As New List(Of String)
-        Dim walk As Action(Of Control) = Sub(c)
-                                             If TypeOf c Is DataGridView Then
-                                                 texts.AddRange(CType(c, DataGridView).Rows.Cast(Of DataGridViewRow).SelectMany(Function(r) r.Cells.Cast(Of DataGridViewCell)).Select(Function(x) CStr(If(x.FormattedValue, ""))))
-                                             ElseIf TypeOf c Is Label Then
-                                                 texts.Add(c.Text)
-                                             End If
-                                             For Each child As Control In c.Controls
-                                                 walk(child)
-                                             Next
-                                         End Sub
-        walk(Session.Find(Of Control)(screen, "prcFastReport"))
-        Return String.Join(vbLf, texts)
-    End Function
     Private Shared Sub Exec(sql As String)
         With JS_SVR
             .SqlCmdType = CommandType.Text

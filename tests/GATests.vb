@@ -262,16 +262,6 @@ Public Class GATests
         Assert.Equal({"TGAI1 0000123 0", "TGAI2  500"}, listed())
     End Sub
 
-    ' The tables a print preview shows.
-    Private Shared Iterator Function Grids(c As Control) As IEnumerable(Of DataGridView)
-        If TypeOf c Is DataGridView Then Yield CType(c, DataGridView)
-        For Each child As Control In c.Controls
-            For Each g In Grids(child)
-                Yield g
-            Next
-        Next
-    End Function
-
     ' The reports' prints: each code's Print previews its template over the rows its procedure wrote. A sale of 7000 in cash with 700
     ' output VAT on an invoice lacking its tax code, a cost of 300 on a cost centre, the receipt's line not invoiced (of any date), a
     ' sales note not invoiced, a purchase of 400 with 40 input VAT on debt, a sale of 600 on debt, an internal transfer of 3 and an
@@ -313,8 +303,7 @@ Public Class GATests
             Using Session.Answer(DialogResult.OK)
                 Session.Press(screen, "btnPrint")
             End Using
-            Dim preview = screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single()
-            Dim shown = Grids(Session.Find(Of Control)(preview, "prcFastReport")).SelectMany(Function(g) CType(g.DataSource, DataTable).Rows.Cast(Of DataRow)).Select(Function(r) r.ItemArray.Select(Function(x) CStr(x)).ToArray())
+            Dim shown = Session.Printed(screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single()).Select(Function(l) l.Split(" "c))
             Assert.True(shown.Any(Function(r) r.Contains(c.Item1(1)) AndAlso r.Contains(c.Item2.ToString("#,##0.##"))), c.Item1(0) & " previews no row of " & c.Item1(1) & " " & c.Item2)
         Next
     End Sub

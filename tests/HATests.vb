@@ -369,16 +369,8 @@ Public Class HATests
         End If
         Session.Press(screen, "btnPrint")
         Dim preview = screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Last()
-        Dim texts As New List(Of String)
-        Dim walk As Action(Of Control) = Sub(c)
-                                             If TypeOf c Is DataGridView Then texts.AddRange(CType(c, DataGridView).Rows.Cast(Of DataGridViewRow).SelectMany(Function(r) r.Cells.Cast(Of DataGridViewCell).Select(Function(x) CStr(If(x.FormattedValue, "")))))
-                                             For Each child As Control In c.Controls
-                                                 walk(child)
-                                             Next
-                                         End Sub
-        walk(preview)
         Assert.Equal(template, Session.Find(Of Control)(preview, "lblMRowID").Text)
-        Assert.Contains(expected, String.Join(" ", texts))
+        Assert.Contains(expected, String.Join(" ", Session.Printed(preview)))
         preview.Close()
     End Sub
 End Class

@@ -88,24 +88,6 @@ Public Class HITests
         Return view.Columns.Cast(Of Columns.GridColumn).ToDictionary(Function(c) c.FieldName, Function(c) view.GetRowCellValue(row, c.FieldName))
     End Function
 
-    ' Every cell and label that the preview (FR_frmMaster) of a print button shows.
-    Private Shared Function Printed() As String
-        Application.DoEvents()
-        Dim texts As New List(Of String)
-        Dim walk As Action(Of Control) = Sub(c)
-                                             If TypeOf c Is DataGridView Then
-                                                 texts.AddRange(CType(c, DataGridView).Rows.Cast(Of DataGridViewRow).SelectMany(Function(r) r.Cells.Cast(Of DataGridViewCell)).Select(Function(x) CStr(If(x.FormattedValue, ""))))
-                                             ElseIf TypeOf c Is Label Then
-                                                 texts.Add(c.Text)
-                                             End If
-                                             For Each child As Control In c.Controls
-                                                 walk(child)
-                                             Next
-                                         End Sub
-        walk(Application.OpenForms.OfType(Of Welvotro.FR.FR_frmMaster).Last())
-        Return String.Join("|", texts)
-    End Function
-
     <Fact>
     Public Sub PITTable_SavesItsBracketsAndReopensThem()
         Exec("DELETE FROM HI_tblPITTable WHERE PITID = 'THIN'")
@@ -131,8 +113,8 @@ Public Class HITests
         Assert.Equal(2, brackets.RowCount)
         Assert.Equal(10D, CDec(brackets.GetRowCellValue(1, "LevelPer")))
         Session.Press(screen, "btnPrint")
-        Assert.Contains("BIỂU THUẾ TNCN", Printed())
-        Assert.Matches("5[,.]000[,.]000", Printed())
+        Assert.Contains("BIỂU THUẾ TNCN", String.Join(" ", Session.Printed(Application.OpenForms.OfType(Of Welvotro.FR.FR_frmMaster).Last())))
+        Assert.Matches("5[,.]000[,.]000", String.Join(" ", Session.Printed(Application.OpenForms.OfType(Of Welvotro.FR.FR_frmMaster).Last())))
     End Sub
 
     <Fact>
@@ -268,7 +250,7 @@ Public Class HITests
         Exec("INSERT IGNORE INTO HI_tblWards (WardsID, WardsName, DistrictID) VALUES ('THW', 'Xã thử', 'THD')")
         Exec("INSERT INTO HR_tblEmpFamily (RowID, EmpRowID, FullName, IsPIT, WardsID) VALUES ('THF1', '" & Emp & "', 'Con thử', 1, 'THW'), ('THF2', '" & Emp & "', 'Không tính', 0, '')")
         Session.Press(Session.Open("HI43"), "btnPrint")
-        Assert.Contains("Con thử", Printed())
+        Assert.Contains("Con thử", String.Join(" ", Session.Printed(Application.OpenForms.OfType(Of Welvotro.FR.FR_frmMaster).Last())))
         Dim family = ReportRow("HI43", "dgbGrid")
         Assert.Equal("Con thử", family("FullName"))
         Assert.Equal("Xã thử", family("WardsName"))

@@ -211,14 +211,6 @@ Public Class HKTests
         Exec("INSERT INTO HK_tblBonusDetail (MRowID, EmpRowID, BonusAmt, AdvanceBonus, SalaryBonus) VALUES ('HKTA', 'HKT1', 400, 400, 0), ('HKTB', 'HKT2', 900, 0, 900)")
         Dim screen = Session.Open(code)
         Session.Press(screen, "btnPrint")
-        Dim texts As New List(Of String)
-        Dim walk As Action(Of Control) = Sub(c)
-                                             If TypeOf c Is DataGridView Then texts.AddRange(CType(c, DataGridView).Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join(" ", r.Cells.Cast(Of DataGridViewCell).Select(Function(x) CStr(If(x.FormattedValue, ""))))))
-                                             For Each child As Control In c.Controls
-                                                 walk(child)
-                                             Next
-                                         End Sub
-        walk(screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Last())
-        Assert.Contains(texts, Function(t) t.Contains(shown))
+        Assert.Contains(Session.Printed(screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Last()), Function(t) t.Contains(shown))
     End Sub
 End Class

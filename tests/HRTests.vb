@@ -243,18 +243,10 @@ Public Class HRTests
         Next
         Session.Press(screen, "btnPrint")
         Dim preview = screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Last()
-        Dim texts As New List(Of String)
-        Dim walk As Action(Of Control) = Sub(c)
-                                             If TypeOf c Is DataGridView Then texts.AddRange(CType(c, DataGridView).Rows.Cast(Of DataGridViewRow).SelectMany(Function(r) r.Cells.Cast(Of DataGridViewCell).Select(Function(x) CStr(If(x.FormattedValue, "")))))
-                                             If TypeOf c Is Label Then texts.Add(c.Text)
-                                             For Each child As Control In c.Controls
-                                                 walk(child)
-                                             Next
-                                         End Sub
-        walk(preview)
+        Dim texts = String.Join(" ", Session.Printed(preview))
         preview.Close()
         screen.Close()
-        If code <> "HR79" Then Assert.Contains(Emp, String.Join(" ", texts))
-        Assert.Contains(shown, String.Join(" ", texts))
+        If code <> "HR79" Then Assert.Contains(Emp, texts)
+        Assert.Contains(shown, texts)
     End Sub
 End Class

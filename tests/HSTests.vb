@@ -361,17 +361,10 @@ Public Class HSTests
             Session.Find(Of Welvotro.AP.AP_Option3)(screen, "optPayTime").Value = payTime
         End If
         Session.Press(screen, "btnPrint")
-        Dim texts As New List(Of String)
-        Dim walk As Action(Of Control) = Sub(c)
-                                             If TypeOf c Is DataGridView Then texts.AddRange(CType(c, DataGridView).Rows.Cast(Of DataGridViewRow).SelectMany(Function(r) r.Cells.Cast(Of DataGridViewCell).Select(Function(x) CStr(If(x.FormattedValue, "")))))
-                                             For Each child As Control In c.Controls
-                                                 walk(child)
-                                             Next
-                                         End Sub
         Dim preview = screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Last()
-        walk(preview)
+        Dim lines = Session.Printed(preview)
         preview.Close()
-        Assert.Contains(emp, texts)
-        Assert.Contains(amount, texts)
+        Assert.Contains(lines, Function(l) l.Split(" "c).Contains(emp))
+        Assert.Contains(lines, Function(l) l.Split(" "c).Contains(amount))
     End Sub
 End Class

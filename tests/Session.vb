@@ -49,6 +49,20 @@ Public Class Session
         Return CType(member.GetValue(screen), T)
     End Function
 
+    ''' <summary>The lines that a print preview (FR_frmMaster) shows: each label's text, and each table row's cells as the grid shows them.</summary>
+    Public Shared Function Printed(preview As Form) As String()
+        Dim lines As New List(Of String)
+        Dim walk As Action(Of Control) = Sub(c)
+                                             If TypeOf c Is Label Then lines.Add(c.Text)
+                                             If TypeOf c Is DataGridView Then lines.AddRange(CType(c, DataGridView).Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join(" ", r.Cells.Cast(Of DataGridViewCell).Select(Function(x) CStr(If(x.FormattedValue, ""))))))
+                                             For Each child As Control In c.Controls
+                                                 walk(child)
+                                             Next
+                                         End Sub
+        walk(Find(Of Control)(preview, "prcFastReport"))
+        Return lines.ToArray()
+    End Function
+
     ''' <summary>Types a value into a box of the screen and leaves it, as the user does: its bindings take the value.</summary>
     Public Shared Sub Enter(screen As Control, box As String, value As Object)
         Dim ctl = Find(Of Control)(screen, box)
