@@ -360,15 +360,7 @@ Public Class HTTests
             If code = "HT72" Then Session.Enter(report, "cmbReportID", "FRHT7201")
             Session.Press(report, "btnPrint")
             Dim preview = main.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Last()
-            Dim lines As New List(Of String)
-            Dim walk As Action(Of Control) = Sub(c)
-                                                 If TypeOf c Is DataGridView Then lines.AddRange(CType(c, DataGridView).Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join(" ", r.Cells.Cast(Of DataGridViewCell).Select(Function(x) CStr(If(x.FormattedValue, ""))))))
-                                                 For Each child As Control In c.Controls
-                                                     walk(child)
-                                                 Next
-                                             End Sub
-            walk(preview)
-            lines = lines.Where(Function(l) l.Contains("HTT")).ToList()
+            Dim lines = Session.Printed(preview).Where(Function(l) l.Contains("HTT")).ToList()
             seen.Add(code & ":" & Session.Find(Of Control)(preview, "lblMRowID").Text & ":" & If(lines.Any(Function(l) l.Contains(shown(code))), shown(code), String.Join(";", lines)))
             preview.Close()
             report.Dispose()

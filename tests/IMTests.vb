@@ -691,15 +691,7 @@ Public Class IMTests
         Using Session.Answer(DialogResult.OK)
             Session.Press(If(code = "IM88", Session.Find(Of Control)(screen, "JS_ActionBar1"), screen), "btnPrint")
         End Using
-        Dim texts As New List(Of String)
-        Dim walk As Action(Of Control) = Sub(c)
-                                             If TypeOf c Is DataGridView Then texts.AddRange(CType(c, DataGridView).Rows.Cast(Of DataGridViewRow).SelectMany(Function(r) r.Cells.Cast(Of DataGridViewCell).Select(Function(x) CStr(If(x.FormattedValue, "")))))
-                                             For Each child As Control In c.Controls
-                                                 walk(child)
-                                             Next
-                                         End Sub
-        walk(screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single())
-        Assert.Contains(If(code = "IM88", CStr(doc("DocumentID")), Item), texts)
+        Assert.Contains(Session.Printed(screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single()), Function(l) l.Split(" "c).Contains(If(code = "IM88", CStr(doc("DocumentID")), Item)))
     End Sub
 
     ' IE's BOM picker lists the approved internal receipts of its object and brings in, for the lines ticked, the materials of their
