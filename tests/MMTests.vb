@@ -475,15 +475,7 @@ Public Class MMTests
             Next
             Session.Press(screen, "btnPrint")
             Dim preview = screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Last()
-            Dim texts As New List(Of String)
-            Dim walk As Action(Of Control) = Sub(c)
-                                                 If TypeOf c Is DataGridView Then texts.AddRange(CType(c, DataGridView).Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join(" ", r.Cells.Cast(Of DataGridViewCell).Select(Function(x) CStr(If(x.FormattedValue, ""))))))
-                                                 For Each child As Control In c.Controls
-                                                     walk(child)
-                                                 Next
-                                             End Sub
-            walk(preview)
-            Assert.Contains(texts, Function(t) t.Contains(key) AndAlso t.Split(" "c).Contains(value))
+            Assert.Contains(Session.Printed(preview), Function(t) t.Contains(key) AndAlso t.Split(" "c).Contains(value))
         Finally
             Exec("DELETE FROM MM_tblMoveM WHERE MRowID = 'T38V13'")
             Exec("DELETE FROM MM_tblMove WHERE MRowID = 'T38V13'")

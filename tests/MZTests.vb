@@ -279,19 +279,12 @@ Public Class MZTests
         Next
         Session.Press(screen, "btnPrint")
         Dim preview = screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Last()
-        Dim texts As New List(Of String)
-        Dim walk As Action(Of Control) = Sub(c)
-                                             If TypeOf c Is DataGridView Then texts.AddRange(CType(c, DataGridView).Rows.Cast(Of DataGridViewRow).SelectMany(Function(r) r.Cells.Cast(Of DataGridViewCell).Select(Function(x) CStr(If(x.FormattedValue, "")))))
-                                             For Each child As Control In c.Controls
-                                                 walk(child)
-                                             Next
-                                         End Sub
-        walk(preview)
+        Dim texts = String.Join(" ", Session.Printed(preview))
         preview.Close()
         screen.Close()
         Exec("DELETE FROM GA_tblEntryDetail WHERE MRowID = 'T9ZP7'")
         Exec("DELETE FROM IM_tblEntryItem WHERE MRowID = 'T9ZP8'")
         Exec("DELETE FROM GA_tblEntry WHERE MRowID IN ('T9ZP7', 'T9ZP8')")
-        Assert.Contains(shown, String.Join(" ", texts))
+        Assert.Contains(shown, texts)
     End Sub
 End Class

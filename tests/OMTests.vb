@@ -270,15 +270,7 @@ Public Class OMTests
         End Using
         zip.Dispose()
         Session.Press(screen, "btnPrint")
-        Dim texts As New List(Of String)
-        Dim walk As Action(Of Control) = Sub(c)
-                                             If TypeOf c Is DataGridView Then texts.AddRange(CType(c, DataGridView).Rows.Cast(Of DataGridViewRow).SelectMany(Function(r) r.Cells.Cast(Of DataGridViewCell).Select(Function(x) CStr(If(x.FormattedValue, "")))))
-                                             For Each child As Control In c.Controls
-                                                 walk(child)
-                                             Next
-                                         End Sub
-        walk(Application.OpenForms.OfType(Of Welvotro.FR.FR_frmMaster).Last())
-        Assert.Contains(value, texts)
+        Assert.Contains(Session.Printed(Application.OpenForms.OfType(Of Welvotro.FR.FR_frmMaster).Last()), Function(l) l.Split(" "c).Contains(value))
     End Sub
 
     ' OM44 by order: what the order still needs sent (200 needed, 150 sent, 10 taken back, 20 moved to another order) and what its
