@@ -67,16 +67,7 @@ Public Class PMTests
     Private Shared Function Preview(screen As Form, report As String) As String
         Dim shown = screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single()
         Assert.Equal(report, shown.ParaFR.ReportID)
-        Dim texts As New List(Of String)
-        Dim walk As Action(Of Control) = Sub(c)
-                                             If TypeOf c Is DataGridView Then texts.AddRange(CType(c, DataGridView).Rows.Cast(Of DataGridViewRow).SelectMany(Function(r) r.Cells.Cast(Of DataGridViewCell).Select(Function(x) CStr(If(x.FormattedValue, "")))))
-                                             If TypeOf c Is Label Then texts.Add(c.Text)
-                                             For Each child As Control In c.Controls
-                                                 walk(child)
-                                             Next
-                                         End Sub
-        walk(shown)
-        Return String.Join(" ", texts)
+        Return String.Join(" ", Session.Printed(shown))
     End Function
 
     ' Does work on the dialog of type T that open shows, as the user does; one left open is cancelled.

@@ -8,14 +8,14 @@ Public Class ReportTests
         Dim entry = LogAction("T")
         MenuItem(Session.Open("ADLG"), "btnTool", "btnPrt")
         Session.Press(Shown(Of Welvotro.AD.YY_rptAction)(), "btnPrint")
-        Assert.Contains(entry, PreviewText(Shown(Of FR_frmMaster)()))
+        Assert.Contains(entry, String.Join(" ", Session.Printed(Shown(Of FR_frmMaster)())))
     End Sub
 
     <Fact>
     Public Sub AccountList_PrintShowsTheSavedAccountInThePreview()
         SaveAccount("T9992", "Tiền in thử")
         Session.Press(Session.Open("CLA"), "btnPrint")
-        Assert.Contains("Tiền in thử", PreviewText(Shown(Of FR_frmMaster)()))
+        Assert.Contains("Tiền in thử", String.Join(" ", Session.Printed(Shown(Of FR_frmMaster)())))
     End Sub
 
     <Fact>
@@ -34,7 +34,7 @@ Public Class ReportTests
             PressTool(Shown(Of FR_frmMaster)(), "Hiệu chỉnh ngôn ngữ")
         End Using
         PressTool(Shown(Of FR_frmMaster)(), "English")
-        Assert.Contains(title, PreviewText(Shown(Of FR_frmMaster)()))
+        Assert.Contains(title, String.Join(" ", Session.Printed(Shown(Of FR_frmMaster)())))
     End Sub
 
     <Fact>
@@ -186,9 +186,9 @@ Public Class ReportTests
                                                  End Sub)
             PressTool(Shown(Of FR_frmMaster)(), "Người ký chứng từ")
         End Using
-        Assert.Contains(signer, PreviewText(Shown(Of FR_frmMaster)()))
+        Assert.Contains(signer, String.Join(" ", Session.Printed(Shown(Of FR_frmMaster)())))
         Session.Press(Session.Open("CLA"), "btnPrint")
-        Assert.Contains(signer, PreviewText(Shown(Of FR_frmMaster)()))
+        Assert.Contains(signer, String.Join(" ", Session.Printed(Shown(Of FR_frmMaster)())))
     End Sub
 
     <Fact>
@@ -215,7 +215,7 @@ Public Class ReportTests
         Session.Open("CLA")
         FR_MenuFR.ReportShow(New JS_ParaFR With {.ReportID = "CLA", .MenuID = "CLA", .CanPrt = False}) ' as the report screens pass MenuAllow.IsPrt
         Dim preview = Shown(Of FR_frmMaster)()
-        Assert.Contains("Tiền in thử", PreviewText(preview))
+        Assert.Contains("Tiền in thử", String.Join(" ", Session.Printed(preview)))
         Dim bar = CType(Session.Find(Of FastReport.Preview.PreviewControl)(preview, "prcFastReport").ToolBar, ToolStrip)
         Assert.All({"btnPrint", "btnSave", "mnuEmail", "mnuZalo"}, Sub(item) Assert.False(bar.Items(item).Enabled, item))
     End Sub
@@ -318,27 +318,6 @@ Public Class ReportTests
     Private Shared Function Shown(Of T As Form)() As T
         Application.DoEvents()
         Return Application.OpenForms.OfType(Of T).Last()
-    End Function
-
-    ''' <summary>Every text and cell that the report's preview shows.</summary>
-    Private Shared Function PreviewText(screen As Form) As String
-        Dim texts As New List(Of String)
-        Dim walk As Action(Of Control) = Sub(c)
-                                             If TypeOf c Is DataGridView Then
-                                                 For Each row As DataGridViewRow In CType(c, DataGridView).Rows
-                                                     For Each cell As DataGridViewCell In row.Cells
-                                                         texts.Add(CStr(If(cell.FormattedValue, "")))
-                                                     Next
-                                                 Next
-                                             ElseIf TypeOf c Is Label Then
-                                                 texts.Add(c.Text)
-                                             End If
-                                             For Each child As Control In c.Controls
-                                                 walk(child)
-                                             Next
-                                         End Sub
-        walk(Session.Find(Of Control)(screen, "prcFastReport"))
-        Return String.Join(vbLf, texts)
     End Function
 
 End Class

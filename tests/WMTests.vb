@@ -103,23 +103,8 @@ Public Class WMTests
         Assert.Equal("Vải thử 7 14", items.GetRowCellValue(0, "ItemName1") & " " & CDec(items.GetRowCellValue(0, "CostUM1")).ToString("0.##") & " " &
                      CDec(items.GetRowCellValue(0, "CostUM2")).ToString("0.##"))
         Session.Press(reopened, "btnPrint")
-        Assert.Contains("Vải thử", Printed())
+        Assert.Contains("Vải thử", String.Join(" ", Session.Printed(Application.OpenForms.OfType(Of Welvotro.FR.FR_frmMaster).Last())))
     End Sub
-
-    ' The lines that the last print preview (FR_frmMaster) shows, as one text.
-    Private Shared Function Printed() As String
-        Application.DoEvents()
-        Dim texts As New List(Of String)
-        Dim walk As Action(Of Control) = Sub(c)
-                                             If TypeOf c Is DataGridView Then texts.AddRange(CType(c, DataGridView).Rows.Cast(Of DataGridViewRow).SelectMany(Function(r) r.Cells.Cast(Of DataGridViewCell).Select(Function(x) CStr(If(x.FormattedValue, "")))))
-                                             If TypeOf c Is Label Then texts.Add(c.Text)
-                                             For Each child As Control In c.Controls
-                                                 walk(child)
-                                             Next
-                                         End Sub
-        walk(Application.OpenForms.OfType(Of Welvotro.FR.FR_frmMaster).Last())
-        Return String.Join(" ", texts)
-    End Function
 
     <Fact>
     Public Sub NormCost_AMaterialWithoutItsPriceIsRefused()
@@ -218,6 +203,6 @@ Public Class WMTests
         Dim rows = Enumerable.Range(0, grid.RowCount).Where(Function(i) CStr(grid.GetRowCellValue(i, keyColumn)) = key)
         Assert.Equal(expected, String.Join(" ", rows.Select(Function(i) CDec(grid.GetRowCellValue(i, column)).ToString("0.##"))))
         Session.Press(screen, "btnPrint")
-        Assert.Equal(expected <> "", Printed().Contains(key))
+        Assert.Equal(expected <> "", String.Join(" ", Session.Printed(Application.OpenForms.OfType(Of Welvotro.FR.FR_frmMaster).Last())).Contains(key))
     End Sub
 End Class
