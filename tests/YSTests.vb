@@ -308,7 +308,7 @@ Public Class YSTests
                                        Session.Press(f, "btnPrint")
                                        If f.Visible Then f.Dispose()
                                    End Sub, Sub() Session.Press(screen, "btnPrint"))
-        Dim preview = PreviewText(Application.OpenForms.OfType(Of Welvotro.FR.FR_frmMaster).Last())
+        Dim preview = String.Join(" ", Session.Printed(Application.OpenForms.OfType(Of Welvotro.FR.FR_frmMaster).Last()))
         Assert.Contains("YPL1", preview)
         Assert.Contains("YPO6", preview)
     End Sub
@@ -321,27 +321,8 @@ Public Class YSTests
         Dim screen = Session.Open("YS8")
         Session.Enter(screen, "txtPONo", "YPO8")
         Session.Press(screen, "btnPrint")
-        Assert.Contains("YPU1", PreviewText(Application.OpenForms.OfType(Of Welvotro.FR.FR_frmMaster).Last()))
+        Assert.Contains("YPU1", String.Join(" ", Session.Printed(Application.OpenForms.OfType(Of Welvotro.FR.FR_frmMaster).Last())))
     End Sub
-
-    ''' <summary>Every text and cell that the report's preview shows.</summary>
-    Private Shared Function PreviewText(screen As Form) As String
-        Dim texts As New List(Of String)
-        Dim walk As Action(Of Control) = Sub(c)
-                                             If TypeOf c Is DataGridView Then
-                                                 For Each row As DataGridViewRow In CType(c, DataGridView).Rows
-                                                     texts.AddRange(row.Cells.Cast(Of DataGridViewCell).Select(Function(cell) CStr(If(cell.FormattedValue, ""))))
-                                                 Next
-                                             ElseIf TypeOf c Is Label Then
-                                                 texts.Add(c.Text)
-                                             End If
-                                             For Each child As Control In c.Controls
-                                                 walk(child)
-                                             Next
-                                         End Sub
-        walk(Session.Find(Of Control)(screen, "prcFastReport"))
-        Return String.Join(vbLf, texts)
-    End Function
 
     ' YSP's Excel import (YSPL.xlsx, sheet YS_tmpPackage): the lines of one carton (customer, SO, PO, carton number) make one new
     ' carton with all of them, listed after the import.
