@@ -489,6 +489,20 @@ Public Class YPTests
         Container()
     End Sub
 
+    ''' <summary>The lines that the print preview (FR_frmMaster) shows, as one text.</summary>
+    Private Shared Function Printed(preview As Form) As String
+        Dim texts As New List(Of String)
+        Dim walk As Action(Of Control) = Sub(c)
+                                             If TypeOf c Is DataGridView Then texts.AddRange(CType(c, DataGridView).Rows.Cast(Of DataGridViewRow).SelectMany(Function(r) r.Cells.Cast(Of DataGridViewCell).Select(Function(x) CStr(If(x.FormattedValue, "")))))
+                                             If TypeOf c Is Label Then texts.Add(c.Text)
+                                             For Each child As Control In c.Controls
+                                                 walk(child)
+                                             Next
+                                         End Sub
+        walk(preview)
+        Return String.Join(" ", texts)
+    End Function
+
     ' Each report's print, opened from the menu, previews its template (FR<code>01) over the rows its procedure wrote: a known value
     ' of the data put in (the machine, the worker, the production order, the container's package or pallet, the requisition).
     <Fact>
@@ -528,7 +542,7 @@ Public Class YPTests
                     If "YPP71 YPP72 YPP73 YPS32".Contains(code) Then Session.Enter(Session.Find(Of Control)(screen, "AP_ucReportList1"), "cmbReportID", "FR" & code & "01")
                     Session.Press(Session.Find(Of Control)(screen, bar), button)
                     Dim preview = TryCast(main.ActiveMdiChild, Welvotro.FR.FR_frmMaster)
-                    Dim shown = If(preview Is Nothing, "", Session.Find(Of Control)(preview, "lblMRowID").Text & " " & String.Join(" ", Session.Printed(preview)))
+                    Dim shown = If(preview Is Nothing, "", Session.Find(Of Control)(preview, "lblMRowID").Text & " " & Printed(preview))
                     If Not shown.StartsWith("FR" & code & "01 ") OrElse Not shown.Contains(pair.Split("="c)(1)) Then failed.Add(code)
                     preview?.Close()
                     screen.Close()
