@@ -184,27 +184,62 @@ Public Class YPTests
         Exec("INSERT INTO YP_tblWagePrice (MRowID, TransID, ApplyDate) VALUES ('YPT9P', 'YPY', DATE_SUB(CURDATE(), INTERVAL 1 DAY))")
         Exec("INSERT INTO YP_tblWagePriceItem (RowID, MRowID, ModelID, PriceStd) VALUES ('YPT9P1', 'YPT9P', 'YPMOD', 1)")
         Exec("INSERT INTO YP_tblWagePriceItem (RowID, MRowID, MachineID, PriceStd) VALUES ('YPT9P2', 'YPT9P', 'YPMAC1', 2)")
-        For run = 1 To 2
-            Dim failed As Exception = Nothing
-            Dim timer As New Timer With {.Interval = 100}
-            AddHandler timer.Tick, Sub()
-                                       Dim f = Application.OpenForms.OfType(Of YP_frmMaster_Calc).FirstOrDefault(Function(x) x.Modal)
-                                       If f Is Nothing Then Return
-                                       timer.Stop()
-                                       Try
-                                           Session.Press(Session.Find(Of Control)(f, "JS_PrintBar1"), "btnPrint")
-                                       Catch ex As Exception
-                                           failed = ex
-                                       End Try
-                                       f.Close()
-                                   End Sub
-            timer.Start()
-            Welvotro.AP.AP_Menu.MenuMdi(New JS_MenuAllow With {.MenuID = "YPY9"})
-            timer.Dispose()
-            If failed IsNot Nothing Then Throw failed
-        Next
+        WageRun("YPY9")
+        WageRun("YPY9")
         Assert.Equal(150D, CDec(Value("SELECT SUM(SalaAmt) FROM YP_tblWageCalc WHERE TransID = 'YPY' AND EmpRowID = 'YPER1'")))
         Assert.Equal(50D, CDec(Value("SELECT SUM(SalaAmt) FROM YP_tblWageCalc WHERE TransID = 'YPY' AND EmpRowID = 'YPER2'")))
+    End Sub
+
+    ''' <summary>Runs the wage calculation of a line's menu code for the period it offers, as its Print button does.</summary>
+    Private Shared Sub WageRun(code As String)
+        WhileShown(Of YP_frmMaster_Calc)(Sub() Welvotro.AP.AP_Menu.MenuMdi(New JS_MenuAllow With {.MenuID = code}),
+                                         Sub(f) Session.Press(Session.Find(Of Control)(f, "JS_PrintBar1"), "btnPrint"))
+    End Sub
+
+    ' YPWW, YPW9, YPW32: the weaving line keeps its workers on the machine line and its quantity from the scale; the wage run
+    ' pays the line's two workers equally, and the period's report shows the weighed quantity.
+    <Fact>
+    Public Sub WeavingLine_PaysTheLinesWorkersAndReportsTheWeighedQuantity()
+        Plant()
+        Exec("INSERT INTO HR_tblEmpList (EmpRowID, EmpID, EmpName) VALUES ('YPER2', 'YPE2', 'Công nhân thử 2') ON DUPLICATE KEY UPDATE EmpID = 'YPE2'")
+        Exec("INSERT IGNORE INTO HR_tblEmpJob (RowID, EmpRowID, DepartID, Date1) VALUES ('YPTJ1', 'YPER1', 'YPD1', '2020-01-01'), ('YPTJ2', 'YPER2', 'YPD1', '2020-01-01')")
+        JS_dtEmp2 = Nothing
+        Exec("DELETE w FROM YP_tblDailyList d JOIN YP_tblDailyWork w ON w.MRowID = d.MRowID WHERE d.TransID = 'YPW'")
+        Exec("DELETE FROM YP_tblWageCalc WHERE TransID = 'YPW'")
+        Exec("DELETE i, p FROM YP_tblWagePrice p LEFT JOIN YP_tblWagePriceItem i ON i.MRowID = p.MRowID WHERE p.TransID = 'YPW'")
+        Exec("INSERT INTO YP_tblWagePrice (MRowID, TransID, ApplyDate) VALUES ('YPTWP', 'YPW', DATE_SUB(CURDATE(), INTERVAL 1 DAY))")
+        Exec("INSERT INTO YP_tblWagePriceItem (RowID, MRowID, ModelID, PriceStd) VALUES ('YPTWP1', 'YPTWP', 'YPMOD', 25)")
+        Dim screen = Session.Open("YPWW")
+        Session.Enter(screen, "slkDepartID", "YPD1")
+        Session.Enter(screen, "slkMacCateID", "YPCAT")
+        Session.Enter(screen, "optShift", "1N1")
+        Session.Press(Session.Find(Of Control)(screen, "JS_PrintBar1"), "btnPrint")
+        Session.Press(screen, "btnEdit")
+        Dim items = Session.Find(Of GridView)(screen, "dgbItem")
+        items.SetRowCellValue(0, "QtyUM1SS", 2210D)
+        items.SetRowCellValue(0, "AdjQty1", 35D)
+        items.SetRowCellValue(0, "Emp1ID", "YPE1")
+        items.SetRowCellValue(0, "Emp2ID", "YPE2")
+        Session.Press(screen, "btnSave")
+        Assert.Equal(2245D, CDec(Value("SELECT w.SalaQty1 FROM YP_tblDailyWork w JOIN YP_tblDailyList d ON d.MRowID = w.MRowID WHERE d.TransID = 'YPW' AND d.DepartID = 'YPD1'")))
+        WageRun("YPW9")
+        Assert.Equal({28062.5D, 28062.5D}, {"YPER1", "YPER2"}.Select(Function(e) CDec(Value("SELECT SUM(SalaAmt) FROM YP_tblWageCalc WHERE TransID = 'YPW' AND EmpRowID = '" & e & "'"))))
+        screen = Session.Open("YPW32")
+        Session.Press(Session.Find(Of Control)(screen, "JS_PrintBar1"), "btnGrid")
+        Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
+        Dim row = Enumerable.Range(0, grid.RowCount).Select(Function(i) grid.GetDataRow(i)).Single(Function(r) CStr(r("DepartID")) = "YPD1")
+        Assert.Equal({2210D, 2245D}, {CDec(row("QtyUM1IV")), CDec(row("SalaQty1"))})
+    End Sub
+
+    ' YPW31: each machine line of the day shows the workers of its report and sub-shift beneath it.
+    <Fact>
+    Public Sub Weave31_ShowsTheLinesWithTheirWorkers()
+        Lines()
+        Dim screen = Session.Open("YPW31")
+        Session.Press(Session.Find(Of Control)(screen, "JS_PrintBar1"), "btnGrid")
+        Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
+        Dim row = Enumerable.Range(0, grid.RowCount).Select(Function(i) grid.GetDataRow(i)).Single(Function(r) CStr(r("DepartID")) = "YPD2")
+        Assert.Equal({"YPE1"}, row.GetChildRows("Material").Select(Function(r) CStr(r("EmpID"))))
     End Sub
 
     ' YPY34: the wage rate report shows each worker's rate on the latest sheet of the department dated on or before its date.
@@ -284,7 +319,8 @@ Public Class YPTests
         Assert.Equal({"YPER1", "Công nhân thử"}, {CStr(lines.GetRowCellValue(0, "EmpRow01ID")), CStr(lines.GetRowCellValue(0, "EmpName"))})
     End Sub
 
-    ' YPCP: the wage price sheet's department picker puts the picked department on the sheet's workers page.
+    ' YPCP: the wage price sheet's department picker puts the picked department on the sheet's workers page; saved, the sheet
+    ' keeps it.
     <Fact>
     Public Sub WagePrice_DepartPickerAddsTheDepartment()
         Plant()
@@ -293,6 +329,14 @@ Public Class YPTests
         Tools(screen)
         WhileShown(Of Welvotro.AP.AP_frmPrintList)(Sub() Session.Press(screen, "btnDepart"), Sub(f) Pick(f, "YPD1"))
         Assert.Equal("YPD1", CStr(Session.Find(Of GridView)(screen, "dgbEmp").GetRowCellValue(0, "DepartID")))
+        Session.Enter(screen, "txtMemo1", "YPT price")
+        Click(Session.Find(Of GridView)(screen, "dgbItem"))
+        Using Session.Answer(DialogResult.OK)
+            Session.Press(screen, "btnSave")
+        End Using
+        Dim again = Session.Open("YPCP")
+        Session.Find(Of DevExpress.XtraTab.XtraTabControl)(again, "tabList").SelectedTabPageIndex = 1
+        Assert.Equal("YPD1", CStr(Session.Find(Of GridView)(again, "dgbEmp").GetRowCellValue(0, "DepartID")))
     End Sub
 
     ' YPYG: the work sheet's worker picker lists the workers now in the sheet's department who haven't left, and puts the
@@ -465,7 +509,7 @@ Public Class YPTests
         Assert.Equal({400D, 150D, 250D}, {1, 2, 3}.Select(Function(n) CDec(row("DynYPST" & n))))
     End Sub
 
-    ''' <summary>Today's night shift of department YPD2 on every line: a daily report with machine YPMAC1's line of YPITEM, a schedule line
+    ''' <summary>Today's night shift of department YPD2 on every line: a daily report with machine YPMAC1's line of YPITEM and worker YPE1, a schedule line
     ''' of order YPMO1, worker YPE1's wage share, and the line's wage price of YPMAC1 from yesterday.</summary>
     Private Shared Sub Lines()
         Orders()
@@ -474,6 +518,7 @@ Public Class YPTests
         For Each t In {"YPY", "YPW", "YPC", "YPF", "YPM", "YPS", "YPE", "YPP", "YPR"}
             Exec("INSERT IGNORE INTO YP_tblDailyList (MRowID, TransID, DepartID, MacCateID, WorkDate, ShiftCode) VALUES ('YPTP" & t & "', '" & t & "', 'YPD2', 'YPCAT', CURDATE(), '2D')")
             Exec("INSERT IGNORE INTO YP_tblDailyWork (RowID, MRowID, ShiftSub, MachineID, ViewI3ID, QtyUM1IV, SalaQty1) VALUES ('YPTP" & t & "W', 'YPTP" & t & "', '2D1', 'YPMAC1', 'YPITEM', 90, 100)")
+            Exec("INSERT IGNORE INTO YP_tblDailyEmp (RowID, MRowID, ShiftSub, EmpRowID, SalaHour) VALUES ('YPTP" & t & "E', 'YPTP" & t & "', '2D1', 'YPER1', 8)")
             Exec("INSERT IGNORE INTO YP_tblDailySche (RowID, MRowID, MachineID, MOfRowID, Time1, Time2, QtyUM1) VALUES ('YPTP" & t & "S', 'YPTP" & t & "', 'YPMAC1', 'YPTMOF1', NOW(), NOW(), 300)")
             Exec("INSERT INTO YP_tblWageCalc (TransID, Date1, Date2, WorkDate, ShiftSub, DRowID, MachineID, EmpRowID, SalaQty, SalaAmt) VALUES ('" & t & "', CURDATE(), CURDATE(), CURDATE(), '2D1', 'YPTP" & t & "W', 'YPMAC1', 'YPER1', 100, 150)")
             Exec("INSERT IGNORE INTO YP_tblWagePrice (MRowID, TransID, ApplyDate) VALUES ('YPTP" & t & "P', '" & t & "', DATE_SUB(CURDATE(), INTERVAL 1 DAY))")

@@ -1,8 +1,10 @@
 -- The wage calculation of a production line (YP_frmMaster_Calc; menu YP?9) over a period: each daily report's machine line
 -- earns its wage quantity (first unit: stock-in plus adjustment, unless the report gives it) times the standard wage price
 -- of the line's price sheet in force on the work day (the latest sheet dated on or before it; its line for the machine, else
--- for the machine's model, else for its production line, else the line with none of them), and the report's workers of that
--- sub-shift share the amount by their hours (equally when no hours are entered). Results go to YP_tblWageCalc by period; a
+-- for the machine's model, else for its production line, else the line with none of them), and its workers share the amount by
+-- their hours (equally when no hours are entered): the report's workers of that sub-shift (YP_tblDailyEmp, where the yarn,
+-- coated, flexo, membrane and recycle screens keep them) and those on the machine line itself (EmpRow1ID..EmpRow4ID, where
+-- the weaving, split, end and packing screens keep them). Results go to YP_tblWageCalc by period; a
 -- period that overlaps another calculated one without being the same is shown and kept unless the user asks to delete it.
 
 CREATE TABLE YP_tblWageCalc (
@@ -54,13 +56,26 @@ BEGIN
       JOIN YP_tblDailyList d ON d.MRowID = w.MRowID
       LEFT JOIN EM_tblMachine m ON m.MachineID = w.MachineID
      WHERE d.TransID = t AND d.WorkDate BETWEEN Date1 AND Date2;
+    DROP TEMPORARY TABLE IF EXISTS YP_tmpEmp;
+    CREATE TEMPORARY TABLE YP_tmpEmp AS
+    SELECT c.DRowID, e.EmpRowID, e.SalaHour
+      FROM YP_tmpCalc c JOIN YP_tblDailyEmp e ON e.MRowID = c.MRowID AND e.ShiftSub = c.ShiftSub;
+    INSERT INTO YP_tmpEmp (DRowID, EmpRowID, SalaHour)
+    SELECT c.DRowID, ELT(n.i, w.EmpRow1ID, w.EmpRow2ID, w.EmpRow3ID, w.EmpRow4ID), 0
+      FROM YP_tmpCalc c JOIN YP_tblDailyWork w ON w.RowID = c.DRowID
+      JOIN (SELECT 1 AS i UNION ALL SELECT 2 UNION ALL SELECT 3 UNION ALL SELECT 4) n
+     WHERE ELT(n.i, w.EmpRow1ID, w.EmpRow2ID, w.EmpRow3ID, w.EmpRow4ID) <> '';
+    DROP TEMPORARY TABLE IF EXISTS YP_tmpShare;
+    CREATE TEMPORARY TABLE YP_tmpShare AS
+    SELECT x.DRowID, SUM(x.SalaHour) AS Hours, COUNT(*) AS Emps FROM YP_tmpEmp x GROUP BY x.DRowID;
     INSERT INTO YP_tblWageCalc (TransID, Date1, Date2, iFunc, WorkDate, ShiftSub, DRowID, MachineID, EmpRowID, SalaQty, Price, SalaHour, SalaAmt, CreatorID)
     SELECT t, Date1, Date2, IFNULL(iFunc, 0), c.WorkDate, c.ShiftSub, c.DRowID, c.MachineID, e.EmpRowID, c.SalaQty, c.Price, e.SalaHour,
            ROUND(c.SalaQty * c.Price * IF(s.Hours > 0, e.SalaHour / s.Hours, 1 / s.Emps), 2), IFNULL(UserID, '')
       FROM YP_tmpCalc c
-      JOIN YP_tblDailyEmp e ON e.MRowID = c.MRowID AND e.ShiftSub = c.ShiftSub
-      JOIN (SELECT x.MRowID, x.ShiftSub, SUM(x.SalaHour) AS Hours, COUNT(*) AS Emps FROM YP_tblDailyEmp x GROUP BY x.MRowID, x.ShiftSub) s
-        ON s.MRowID = c.MRowID AND s.ShiftSub = c.ShiftSub;
+      JOIN YP_tmpEmp e ON e.DRowID = c.DRowID
+      JOIN YP_tmpShare s ON s.DRowID = c.DRowID;
+    DROP TEMPORARY TABLE YP_tmpShare;
+    DROP TEMPORARY TABLE YP_tmpEmp;
     DROP TEMPORARY TABLE YP_tmpCalc;
 END //
 

@@ -5,7 +5,8 @@
 
 DELIMITER //
 
--- The machine lines of TransID from Date1 to Date2 (ShiftCode '' or '%' every shift) into YP_tmpOut.
+-- The machine lines of TransID from Date1 to Date2 (ShiftCode '' or '%' every shift) into YP_tmpOut: the quantity as the line's
+-- screen records it (weaving: weighed on the scale, QtyUM1SS), and iRowID, the report and sub-shift that the workers share.
 CREATE PROCEDURE YP_spRptWork(IN TransID VARCHAR(10), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(50), IN MacCateID VARCHAR(50),
     IN ModelID VARCHAR(50), IN ProdLineID VARCHAR(50), IN MachineID VARCHAR(50), IN ShiftCode VARCHAR(10), IN ItemID VARCHAR(50))
 BEGIN
@@ -13,8 +14,9 @@ BEGIN
     CREATE TEMPORARY TABLE YP_tmpOut AS
     SELECT d.WorkDate, d.ShiftCode, w.ShiftSub, d.DepartID, IFNULL(o.ObjectName1, '') AS DepartName, d.MacCateID, w.MachineID,
            IFNULL(c.MachineName1, '') AS MachineName1, IFNULL(c.ModelID, '') AS ModelID, IFNULL(c.ProdLineID, '') AS ProdLineID,
-           w.ViewI3ID AS ItemID, IFNULL(i.ItemName1, '') AS ItemName1, w.StepID, w.UMID1, w.UMID2, w.QtyUM1IV, w.QtyUM2IV, w.AdjQty1,
-           w.AdjQty2, w.SalaQty1, w.SalaQty2, w.SpeedMac, w.HourRun, w.HourStop, w.WorkHour, w.Remark
+           w.ViewI3ID AS ItemID, IFNULL(i.ItemName1, '') AS ItemName1, w.StepID, w.UMID1, w.UMID2,
+           IF(d.TransID = 'YPW', w.QtyUM1SS, w.QtyUM1IV) AS QtyUM1IV, IF(d.TransID = 'YPW', w.QtyUM2SS, w.QtyUM2IV) AS QtyUM2IV, w.AdjQty1,
+           w.AdjQty2, w.SalaQty1, w.SalaQty2, w.SpeedMac, w.HourRun, w.HourStop, w.WorkHour, w.Remark, CONCAT(w.MRowID, w.ShiftSub) AS iRowID
       FROM YP_tblDailyList d
       JOIN YP_tblDailyWork w ON w.MRowID = d.MRowID
       LEFT JOIN EM_tblMachine c ON c.MachineID = w.MachineID
@@ -26,14 +28,15 @@ BEGIN
      ORDER BY d.WorkDate, w.MachineID, w.ShiftSub, w.ViewI3ID;
 END //
 
--- The workers of TransID's reports from Date1 to Date2 into YP_tmpOut.
+-- The workers of TransID's reports from Date1 to Date2 into YP_tmpOut, with the iRowID of the machine lines they work on.
 CREATE PROCEDURE YP_spRptEmp(IN TransID VARCHAR(10), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(50), IN MacCateID VARCHAR(50),
     IN ProdLineID VARCHAR(50), IN ShiftCode VARCHAR(10))
 BEGIN
     DROP TEMPORARY TABLE IF EXISTS YP_tmpOut;
     CREATE TEMPORARY TABLE YP_tmpOut AS
     SELECT d.WorkDate, d.ShiftCode, e.ShiftSub, d.DepartID, IFNULL(o.ObjectName1, '') AS DepartName, e.ProdLineID, e.MachineID,
-           IFNULL(h.EmpID, '') AS EmpID, IFNULL(h.EmpName, '') AS EmpName, e.KindID, e.StepID, e.SalaHour
+           IFNULL(h.EmpID, '') AS EmpID, IFNULL(h.EmpName, '') AS EmpName, e.KindID, e.StepID, e.SalaHour,
+           CONCAT(e.MRowID, e.ShiftSub) AS iRowID
       FROM YP_tblDailyList d
       JOIN YP_tblDailyEmp e ON e.MRowID = d.MRowID
       LEFT JOIN HR_tblEmpList h ON h.EmpRowID = e.EmpRowID

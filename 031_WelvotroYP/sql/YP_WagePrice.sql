@@ -111,7 +111,7 @@ BEGIN
 END //
 
 -- Saves the sheet (a new one when MRowID is empty) and puts the session's lines in place of its lines; a line with no
--- key and no price, or a worker row with no worker, is a grid's blank last row and is left out. Returns MRowID, IsReturn.
+-- key and no price, or a worker row with no department and no worker, is a grid's blank last row and is left out. Returns MRowID, IsReturn.
 CREATE PROCEDURE YP_spWagePrice_Save(IN MRowID VARCHAR(20), IN ApplyDate DATE, IN Memo1 VARCHAR(250), IN Memo2 VARCHAR(250),
     IN CreatorID VARCHAR(20), IN MenuID VARCHAR(20), IN iSave TINYINT, IN SessionID VARCHAR(20))
 BEGIN
@@ -135,7 +135,7 @@ BEGIN
     DELETE d FROM YP_tblWagePriceEmp d WHERE d.MRowID = id;
     INSERT INTO YP_tblWagePriceEmp (RowID, MRowID, DepartID, EmpRowID)
     SELECT IF(EXISTS (SELECT 1 FROM YP_tblWagePriceEmp o WHERE o.RowID = t.RowID), REPLACE(UUID(), '-', ''), t.RowID), id, t.DepartID, t.EmpRowID
-      FROM YP_tmpWagePriceEmp t WHERE t.SessionID = SessionID AND t.EmpRowID <> '';
+      FROM YP_tmpWagePriceEmp t WHERE t.SessionID = SessionID AND (t.EmpRowID <> '' OR t.DepartID <> '');
     DELETE t FROM YP_tmpWagePriceItem t WHERE t.SessionID = SessionID;
     DELETE t FROM YP_tmpWagePriceEmp t WHERE t.SessionID = SessionID;
     SELECT id AS MRowID, 1 AS IsReturn;
