@@ -534,6 +534,30 @@ Public Class YPTests
         Container()
     End Sub
 
+    ' YPVW: a truck weighed in, with a document loaded on it, prints as each of the print window's forms (gate pass, transport
+    ' slip, shipping report, weigh-in and weigh-out tickets).
+    <Fact>
+    Public Sub Weighing_PrintsTheTicketInEachForm()
+        Exec("DELETE FROM SS_tblWeighing WHERE mRowID = 'YPTVW'")
+        Exec("INSERT INTO SS_tblWeighing (mRowID, BranchID, DevCode, DevTruckID, DevDate, DevDate1, Weight1) VALUES ('YPTVW', '" & JS_BranchID & "', 'YPVW01', '51C-YPT', CURDATE(), NOW(), 15200)")
+        Exec("INSERT IGNORE INTO SS_tblWeighingMap (GAmRowID, TransGA, DWmRowID) VALUES ('YPTVWG', 'SI', 'YPTVW')")
+        Dim failed As New List(Of String)
+        Dim screen = Session.Open("YPVW")
+        Dim list = Session.Find(Of GridView)(screen, "dgbList")
+        list.FocusedRowHandle = Enumerable.Range(0, list.RowCount).Single(Function(i) CStr(list.GetRowCellValue(i, "mRowID")) = "YPTVW")
+        For n = 1 To 5
+            WhileShown(Of Welvotro.SS.SS_prtWeighing)(Sub() Session.Press(Session.Find(Of Control)(screen, "JS_ActionBar1"), "btnPrint"),
+                                                      Sub(f)
+                                                          Session.Enter(f, "optPrint", "YPVW" & n)
+                                                          Session.Press(Session.Find(Of Control)(f, "JS_PrintBar1"), "btnPrint")
+                                                      End Sub)
+            Dim preview = TryCast(screen.MdiParent.ActiveMdiChild, Welvotro.FR.FR_frmMaster)
+            If preview Is Nothing OrElse Not String.Join(" ", Session.Printed(preview)).Contains("51C-YPT") Then failed.Add("YPVW" & n)
+            preview?.Close()
+        Next
+        Assert.Empty(failed)
+    End Sub
+
     ''' <summary>The lines that the print preview (FR_frmMaster) shows, as one text.</summary>
     Private Shared Function Printed(preview As Form) As String
         Dim texts As New List(Of String)
@@ -556,11 +580,11 @@ Public Class YPTests
         Dim main = Session.Open("YPZ82").MdiParent
         Dim failed As New List(Of String)
         Using Session.Answer(DialogResult.OK)
-            For Each pair In {"YPY32 YPY38 YPY35 YPW31 YPW32 YPW35 YPC32 YPC38 YPC35 YPF32 YPF38 YPF35 YPM31 YPM38 YPM35 YPS35 YPE33 YPE35 YPE38 YPP31 YPP35 YPR38 YPR35 YPZ82 " &
+            For Each pair In {"YPY32 YPY38 YPY35 YPW32 YPW35 YPC32 YPC38 YPC35 YPF32 YPF38 YPF35 YPM31 YPM38 YPM35 YPS35 YPE33 YPE35 YPE38 YPP31 YPP35 YPR38 YPR35 YPZ82 " &
                               "YPY31 YPC31 YPF31 YPS31 YPE31 YPR31 YPM32 YPS32 YPE32 YPP32 YPR32 YPZ81=YPMAC1",
                               "YPY33 YPW36 YPW44 YPC33 YPF33 YPM33 YPS36 YPE36 YPE39 YPP36 YPR33 YPZ83 YPY36 YPC36 YPF36 YPM36 YPR36 " &
                               "YPY39 YPC39 YPF39 YPM39 YPR39 YPW39 YPS39 YPP39 YPY34 YPW34 YPC34 YPF34 YPM34 YPS34 YPE34 YPP34 YPR34 " &
-                              "YPY37 YPW37 YPC37 YPF37 YPM37 YPS37 YPE37 YPP37 YPR37=YPE1",
+                              "YPY37 YPW37 YPC37 YPF37 YPM37 YPS37 YPE37 YPP37 YPR37 YPW31=YPE1",
                               "YPW61 YPW62 YPW63 YPC61 YPC62 YPF61 YPF62 YPM61 YPM62 YPS61 YPS62 YPZ91 YPC41 YPC42 YPC43=YPMO1", "YPP71=YPTI1", "YPP72=YPTP1", "YPP73=YPCONT", "YPV41 YPVR1 YPVR2=YPRQ1"}
                 For Each code In pair.Split("="c)(0).Split(" "c)
                     JS_dtAllow = Nothing

@@ -1,8 +1,9 @@
 -- Start-up rows: the reports' prints (FR_tblFastReport, ReportID = menu code, MRowID 'FR<code>01'), each a plain template over the
 -- table that its procedure writes, z<OutputName>_YP_tmp<name>: a title, the column headers and one data band. Written through a
--- helper that is dropped again: Cols lists 'Field:Caption' or 'Field:Caption:R' (right-aligned), comma-separated.
+-- helper that is dropped again: Cols lists 'Field:Caption' or 'Field:Caption:R' (right-aligned), comma-separated. YPVW's tickets
+-- (SS_prtWeighing) are printed by their ReportID from its print window and, weighed in or out, straight from the MRowID it names.
 DELIMITER //
-CREATE PROCEDURE YP_spRowsPrint(IN ReportID VARCHAR(20), IN Title VARCHAR(250), IN SQLQuery TEXT, IN Cols TEXT)
+CREATE FUNCTION YP_fnRowsBand(Cols TEXT, DT VARCHAR(5), Top DECIMAL(8, 2)) RETURNS TEXT DETERMINISTIC
 BEGIN
     DECLARE i INT DEFAULT 1;
     DECLARE n INT DEFAULT 1 + LENGTH(Cols) - LENGTH(REPLACE(Cols, ',', ''));
@@ -13,20 +14,32 @@ BEGIN
         SET fld = SUBSTRING_INDEX(tok, ':', 1);
         SET cap = SUBSTRING_INDEX(SUBSTRING_INDEX(tok, ':', 2), ':', -1);
         SET al = IF(LENGTH(tok) - LENGTH(REPLACE(tok, ':', '')) = 2, ' HorzAlign="Right"', '');
-        SET heads = CONCAT(heads, '<TextObject Name="h', i, '" Left="', (i - 1) * w, '" Width="', w, '" Height="18.9" Text="', cap, '"', al,
+        SET heads = CONCAT(heads, '<TextObject Name="', DT, 'h', i, '" Left="', (i - 1) * w, '" Width="', w, '" Height="18.9" Text="', cap, '"', al,
                            ' Font="Tahoma, 8pt, style=Bold"/>');
-        SET datas = CONCAT(datas, '<TextObject Name="d', i, '" Left="', (i - 1) * w, '" Width="', w, '" Height="18.9" Text="[DT1.', fld, ']"', al, '/>');
+        SET datas = CONCAT(datas, '<TextObject Name="', DT, 'd', i, '" Left="', (i - 1) * w, '" Width="', w, '" Height="18.9" Text="[', DT, '.', fld, ']"', al, '/>');
         SET i = i + 1;
     END WHILE;
+    RETURN CONCAT('    <ColumnHeaderBand Name="Head', DT, '" Top="', Top, '" Width="718.2" Height="18.9">', heads, '</ColumnHeaderBand>\n',
+        '    <DataBand Name="Data', DT, '" Top="', Top + 22.9, '" Width="718.2" Height="18.9" DataSource="', DT, '">', datas, '</DataBand>\n');
+END //
+CREATE PROCEDURE YP_spRowsPrint(IN ReportID VARCHAR(20), IN Title VARCHAR(250), IN SQLQuery TEXT, IN Cols TEXT)
+BEGIN
     INSERT INTO FR_tblFastReport (MRowID, ReportID, ReportName1, ReportName2, ReportTitle1, ReportTitle2, FolderName, FileName, FileSource, iRow)
     VALUES (CONCAT('FR', ReportID, '01'), ReportID, Title, ReportID, UPPER(Title), ReportID, 'YP', CONCAT(ReportID, '.frx'), CONCAT(
         '<?xml version="1.0" encoding="utf-8"?>\n<Report ReportInfo.Name="', ReportID, '">\n',
         '  <Dictionary><TableDataSource Name="DT1" ReferenceName="Data.DT1" Enabled="true"/></Dictionary>\n  <ReportPage Name="Page1">\n',
         '    <ReportTitleBand Name="Title1" Width="718.2" Height="28.35"><TextObject Name="t1" Width="718.2" Height="28.35" Text="', UPPER(Title),
-        '" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/></ReportTitleBand>\n',
-        '    <ColumnHeaderBand Name="Head1" Top="32.35" Width="718.2" Height="18.9">', heads, '</ColumnHeaderBand>\n',
-        '    <DataBand Name="Data1" Top="55.25" Width="718.2" Height="18.9" DataSource="DT1">', datas, '</DataBand>\n  </ReportPage>\n</Report>'), 1);
+        '" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/></ReportTitleBand>\n', YP_fnRowsBand(Cols, 'DT1', 32.35), '  </ReportPage>\n</Report>'), 1);
     INSERT INTO FR_tblFastReportSQL (MRowID, DataID, SQLQuery, IsPivot) VALUES (CONCAT('FR', ReportID, '01'), 'DT1', SQLQuery, 1);
+END //
+-- A second table (DT2) printed below the first one's rows.
+CREATE PROCEDURE YP_spRowsPrint2(IN ReportID VARCHAR(20), IN SQLQuery TEXT, IN Cols TEXT)
+BEGIN
+    UPDATE FR_tblFastReport f
+       SET f.FileSource = REPLACE(REPLACE(f.FileSource, '</Dictionary>', '<TableDataSource Name="DT2" ReferenceName="Data.DT2" Enabled="true"/></Dictionary>'),
+                                  '  </ReportPage>', CONCAT(YP_fnRowsBand(Cols, 'DT2', 78.15), '  </ReportPage>'))
+     WHERE f.MRowID = CONCAT('FR', ReportID, '01');
+    INSERT INTO FR_tblFastReportSQL (MRowID, DataID, SQLQuery, IsPivot) VALUES (CONCAT('FR', ReportID, '01'), 'DT2', SQLQuery, 0);
 END //
 DELIMITER ;
 
@@ -35,6 +48,8 @@ DELIMITER ;
 SET @Work = 'WorkDate:Ngày,ShiftSub:Ca,MachineID:Máy,MachineName1:Tên máy,ItemID:Mã hàng,ItemName1:Tên hàng,UMID1:ĐVT,QtyUM1IV:SL nhập kho:R,AdjQty1:Điều chỉnh:R,SalaQty1:SL tính lương:R,HourRun:Giờ chạy:R';
 CALL YP_spRowsPrint('YPY32', N'Báo cáo sản xuất: Sợi', 'SELECT * FROM [z@OutputName_YP_tmp32Yarn1] ORDER BY WorkDate, MachineID, ShiftSub, ItemID', @Work);
 CALL YP_spRowsPrint('YPW31', N'Lịch sản xuất: Máy dệt', 'SELECT * FROM [z@OutputName_YP_tmp31Weave1] ORDER BY MachineID, ShiftSub, ItemID', @Work);
+CALL YP_spRowsPrint2('YPW31', 'SELECT * FROM [z@OutputName_YP_tmp31Weave2] ORDER BY ShiftSub, EmpID',
+    'ShiftSub:Ca,ProdLineID:Dây chuyền,MachineID:Máy,EmpID:Mã NV,EmpName:Họ tên,KindID:Loại công,StepID:Công đoạn,SalaHour:Giờ công:R');
 CALL YP_spRowsPrint('YPW32', N'Báo cáo sản xuất: Dệt', 'SELECT * FROM [z@OutputName_YP_tmp32Weave1] ORDER BY WorkDate, MachineID, ShiftSub, ItemID', @Work);
 CALL YP_spRowsPrint('YPC32', N'Báo cáo sản xuất: Tráng ghép', 'SELECT * FROM [z@OutputName_YP_tmp32Coated1] ORDER BY WorkDate, MachineID, ShiftSub, ItemID', @Work);
 CALL YP_spRowsPrint('YPF32', N'Báo cáo sản xuất: In flexo', 'SELECT * FROM [z@OutputName_YP_tmp32Flexo1] ORDER BY WorkDate, MachineID, ShiftSub, ItemID', @Work);
@@ -176,4 +191,16 @@ SET @Dev = 'DevDate:Ngày giao,DevTruckID:Xe,DevShipNo:Chuyến,EntryID:Phiếu,
 CALL YP_spRowsPrint('YPVR1', N'Lệnh giao hàng', 'SELECT * FROM [z@OutputName_YP_tmpDeliveryRequire] ORDER BY DevDate, DevTruckID, EntryID, RowID', @Dev);
 CALL YP_spRowsPrint('YPVR2', N'Lệnh xuất hàng', 'SELECT * FROM [z@OutputName_YP_tmpDeliveryRequire] ORDER BY DevDate, DevTruckID, EntryID, RowID', @Dev);
 
+-- The truck scale ticket (YPVW1-5; the weigh-in and weigh-out tickets also under the MRowID their windows print straight from).
+SET @Scale = 'DevCode:Số phiếu,DevDate:Ngày,DevTruckID:Số xe,Driver:Tài xế,ObjectName1:Khách hàng,Weight1:KL cân vào:R,Weight2:KL cân ra:R,Weight:KL hàng:R,Remark:Ghi chú';
+CALL YP_spRowsPrint('YPVW1', N'Lệnh ra cổng', 'SELECT * FROM [z@OutputName_SS_prtWeighing] ORDER BY iPaper', @Scale);
+CALL YP_spRowsPrint('YPVW2', N'Phiếu vận chuyển', 'SELECT * FROM [z@OutputName_SS_prtWeighing] ORDER BY iPaper', @Scale);
+CALL YP_spRowsPrint('YPVW3', N'Báo cáo xuất hàng', 'SELECT * FROM [z@OutputName_SS_prtWeighing] ORDER BY iPaper', @Scale);
+CALL YP_spRowsPrint('YPVW4', N'Phiếu cân xe vào', 'SELECT * FROM [z@OutputName_SS_prtWeighing] ORDER BY iPaper', @Scale);
+CALL YP_spRowsPrint('YPVW5', N'Phiếu cân xe ra', 'SELECT * FROM [z@OutputName_SS_prtWeighing] ORDER BY iPaper', @Scale);
+UPDATE FR_tblFastReport f SET f.MRowID = IF(f.ReportID = 'YPVW4', '201007160844040C52F2', '201007161427A288E624') WHERE f.MRowID IN ('FRYPVW401', 'FRYPVW501');
+UPDATE FR_tblFastReportSQL q SET q.MRowID = IF(q.MRowID = 'FRYPVW401', '201007160844040C52F2', '201007161427A288E624') WHERE q.MRowID IN ('FRYPVW401', 'FRYPVW501');
+
 DROP PROCEDURE YP_spRowsPrint;
+DROP PROCEDURE YP_spRowsPrint2;
+DROP FUNCTION YP_fnRowsBand;
