@@ -421,9 +421,10 @@ Public Class OMTests
 
     ' A new receipt (OF) or return (OT) numbered id of the vendor's order T8OO-1 (40 of it received by T8OF-1), its header filled as
     ' its save asks, the order's lines loaded from the tools; the product's norm takes 2 of the fabric a piece.
-    Private Shared Function ProductDoc(code As String, mode As Integer, id As String) As Form
+    Private Shared Function ProductDoc(code As String, mode As Integer, id As String, Optional more As String = Nothing) As Form
         Clear()
         Receipt()
+        If more IsNot Nothing Then Exec(more)
         Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1, UMID, UMID1, Factor, Factor1, iItem, StoreID) VALUES ('T8OM', 'Vải thử', 'MET', 'MET', 1, 1, 2, 'T8OK')")
         Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('627T8', 'Chi phí thử', 0), ('T8K5', 'Kho thử', 5), ('T8K8', 'Giá vốn thử', 8), ('621T8', 'Nguyên liệu thử', 0)")
         Exec("INSERT IGNORE INTO CL_tblStoreList (StoreID, StoreName1, iStore) VALUES ('T8OG', 'Kho nhà gia công thử', 2)")
@@ -478,6 +479,15 @@ Public Class OMTests
         Pick(reopened, "DocumentID", "T8OF-2")
         Assert.Equal(Item, CStr(Session.Find(Of GridView)(reopened, "dgvItemF").GetRowCellValue(0, "FItemID")))
         Assert.Equal("T8OM", CStr(Session.Find(Of GridView)(reopened, "dgvItemM").GetRowCellValue(0, "MItemID")))
+    End Sub
+
+    ' OF's order picker on an order of two lines (100 at 90, 40 of it received; 30 in another colour at 20): each line pulled comes
+    ' with its amount.
+    <Fact>
+    Public Sub Product_EachOrderLinePulledHasItsAmount()
+        Dim screen = ProductDoc("OF", 1, "T8OF-3", "INSERT INTO MM_tblOrderF (RowID, MRowID, FItemID, FColorID, UMID, QtyUM, QtyUM1, CostOM, iRow) VALUES ('T8OO1G', 'T8OO1', '" & Item & "', 'T8C', 'CAI', 30, 30, 20, 2)")
+        Dim lines = Session.Find(Of GridView)(screen, "dgvItemF")
+        Assert.Equal("5400 600", String.Join(" ", Enumerable.Range(0, lines.RowCount).Select(Function(i) CDec(lines.GetRowCellValue(i, "AmtBefVat")).ToString("0.##"))))
     End Sub
 
     ' OT: a return of 10 of the product received on the vendor's order, with the 20 of fabric its norm gives, is saved under the

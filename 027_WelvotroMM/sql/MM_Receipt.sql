@@ -122,7 +122,7 @@ BEGIN
     INSERT INTO MM_tmpLoadF SELECT t.* FROM MM_tmpProductF t WHERE IFNULL(IsTemp, 0) AND t.SessionID = MRowID;
     SELECT q.RowID, q.MRowID, q.SOMRowID, q.MPMRowID, q.MOMRowID, q.IRSRowID, q.SODRowID, q.FItemID, q.FColorID, q.FSizeID, q.AbcID,
            q.LotID, q.QtyUM1, q.QtyUM2, q.QtyUM3, q.CostUM1, q.CostUM2, q.CostAmt, q.StoreID, q.LocalID, q.IvmAcctID, q.OffAcctID,
-           q.ProjID, q.JobID, q.CostID, q.UMID, q.QtyUM, q.CostOM, q.AmtBefVat, q.VatID, q.AmtOfVat, q.IsScrap, q.Remark1, q.Remark2,
+           q.ProjID, q.JobID, q.CostID, q.UMID, q.QtyUM, q.CostOM, q.AmtBefVat, q.VatID, q.AmtOfVat, q.AmtBefVat + q.AmtOfVat AS AmtAftVat, q.IsScrap, q.Remark1, q.Remark2,
            q.ViewF3ID, q.iRow, IFNULL(c.ItemName1, '') AS ItemName1, IFNULL(c.UMID1, '') AS UMID1, IFNULL(c.UMID2, '') AS UMID2, IFNULL(c.UMID3, '') AS UMID3,
            IFNULL(c.iDecUM1, 0) AS iDecUM1, IFNULL(c.iDecUM2, 0) AS iDecUM2, IFNULL(c.iDecUM3, 0) AS iDecUM3, IFNULL(c.Factor1, 1) AS Factor1,
            IFNULL(c.Factor3, 0) AS Factor3, IFNULL(c.IsColor, 0) AS IsColor, IFNULL(c.IsSize, 0) AS IsSize, c.iItem, IFNULL(o.OrderID, '') AS MOID,
