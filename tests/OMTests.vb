@@ -437,6 +437,12 @@ Public Class OMTests
         Exec("REPLACE INTO IM_tblEntryItem (RowID, MRowID, MOMRowID, ItemID, QtyUM1, IsInput) VALUES ('T8OE1M', 'T8OE1', 'T8OO1', 'T8OM', 150, 0)")
         JS_dtAcct = Nothing
         Dim screen = Session.Open(code)
+        ProductFill(screen, code, id)
+        Return screen
+    End Function
+
+    ' The header of a new document of the screen, numbered id (none: the automatic number), and the order's lines it takes.
+    Private Shared Sub ProductFill(screen As Form, code As String, id As String)
         Session.Press(screen, "btnAdd")
         Session.Enter(screen, "txtDocumentID", id)
         Session.Enter(screen, "slkObjectID", Vendor)
@@ -454,8 +460,7 @@ Public Class OMTests
         lines.SetRowCellValue(0, "IvmAcctID", "T8K5")
         lines.SetRowCellValue(0, "OffAcctID", "T8K8")
         lines.SetRowCellValue(0, "VatID", "T8V10")
-        Return screen
-    End Function
+    End Sub
 
     ' The materials of the product lines worked out from the norm (the header button), from the vendor's store.
     Private Shared Sub Materials(screen As Form)
@@ -488,6 +493,24 @@ Public Class OMTests
         Dim screen = ProductDoc("OF", 1, "T8OF-3", "INSERT INTO MM_tblOrderF (RowID, MRowID, FItemID, FColorID, UMID, QtyUM, QtyUM1, CostOM, iRow) VALUES ('T8OO1G', 'T8OO1', '" & Item & "', 'T8C', 'CAI', 30, 30, 20, 2)")
         Dim lines = Session.Find(Of GridView)(screen, "dgvItemF")
         Assert.Equal("5400 600", String.Join(" ", Enumerable.Range(0, lines.RowCount).Select(Function(i) CDec(lines.GetRowCellValue(i, "AmtBefVat")).ToString("0.##"))))
+    End Sub
+
+    ' OF's number button on two receipts of 20 each on the order: the second takes the number after the first's.
+    <Fact>
+    Public Sub Product_SecondReceiptTakesTheNextNumber()
+        Dim screen = ProductDoc("OF", 1, "")
+        For n = 1 To 2
+            If n = 2 Then ProductFill(screen, "OF", "")
+            Dim lines = Session.Find(Of GridView)(screen, "dgvItemF")
+            lines.SetRowCellValue(0, "QtyUM", 20D)
+            lines.SetRowCellValue(0, "QtyUM1", 20D)
+            Materials(screen)
+            Session.Press(screen, "btnAutoID")
+            Save(screen)
+        Next
+        Dim saved = Rows("SELECT e.DocumentID FROM GA_tblEntry e WHERE e.TransID = 'OF' AND e.MRowID <> 'T8OF1' ORDER BY e.DocumentID")
+        Assert.Equal(2, saved.Length)
+        Assert.Equal(CInt(saved(0).Substring(saved(0).Length - 4)) + 1, CInt(saved(1).Substring(saved(1).Length - 4)))
     End Sub
 
     ' OT: a return of 10 of the product received on the vendor's order, with the 20 of fabric its norm gives, is saved under the

@@ -1,6 +1,11 @@
 -- The outsourcing documents' lists, find bars and line grids (OE/OI materials sent and taken back, OM materials moved between orders,
 -- OF products received, OT products returned, OV outsourcing invoices, OF2OV the receipts' lines an invoice takes, IS2OT the requisitions' lines a return takes), on the columns their
--- classes save and read (MM_clsMaterial, MM_clsMove, MM_clsProduct, OM_clsInvoice); 6 combo, 7 button, 10 search where the screen loads a list.
+-- classes save and read (MM_clsMaterial, MM_clsMove, MM_clsProduct, OM_clsInvoice); 6 combo, 7 button, 10 search where the screen loads a list;
+-- their entry-map rows, where their numbers (AD_clsTransCode), status and debts find their tables.
+INSERT INTO AP_tblEntryMap (TransID, TblName, IDName, DateName) VALUES ('OE', 'GA_tblEntry', 'DocumentID', 'DocumentDate'),
+('OI', 'GA_tblEntry', 'DocumentID', 'DocumentDate'), ('OF', 'GA_tblEntry', 'DocumentID', 'DocumentDate'),
+('OT', 'GA_tblEntry', 'DocumentID', 'DocumentDate'), ('OV', 'GA_tblEntry', 'DocumentID', 'DocumentDate'),
+('OM', 'MM_tblMove', 'DocumentID', 'DocumentDate');
 INSERT INTO AP_tblFindBar (FindID, DataFind, DataField, DataType, DataCaption1, DataCaption2, DataFunc, iRow) VALUES
 ('OE', 'PeriodID', 'PeriodID', 4, N'Kỳ', 'Period', 'Like', 1),
 ('OE', 'DocumentID', 'DocumentID', 4, N'Số chứng từ', 'Number', 'Like', 2),
