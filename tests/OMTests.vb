@@ -59,7 +59,7 @@ Public Class OMTests
         Dim failed As Exception = Nothing
         Dim timer As New Timer With {.Interval = 100}
         AddHandler timer.Tick, Sub()
-                                   Dim f = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible)
+                                   Dim f = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible AndAlso x.Modal)
                                    If f Is Nothing Then Return
                                    timer.Stop()
                                    Try
@@ -271,6 +271,54 @@ Public Class OMTests
         zip.Dispose()
         Session.Press(screen, "btnPrint")
         Assert.Contains(Session.Printed(Application.OpenForms.OfType(Of Welvotro.FR.FR_frmMaster).Last()), Function(l) l.Split(" "c).Contains(value))
+    End Sub
+
+    ' Each document's print as its screen offers it, on the list's document and the choice of its print dialog (OM's own has none):
+    ' the preview shows the document's number above its line with the item and the value of the template's column.
+    <Theory>
+    <InlineData("OR", "RequireID", "T8OR-9", "OR1", "T8OF", "30")>
+    <InlineData("OR", "RequireID", "T8OR-9", "OR2", "T8OF", "30")>
+    <InlineData("OR", "RequireID", "T8OR-9", "OR3", "T8OF", "30")>
+    <InlineData("OO", "OrderID", "T8OO-1", "OO1", "T8OF", "90")>
+    <InlineData("OO", "OrderID", "T8OO-1", "OO2", "T8OF", "60")>
+    <InlineData("OO", "OrderID", "T8OO-1", "OO3", "T8OF", "100")>
+    <InlineData("OE", "DocumentID", "T8OE-9", "OE", "T8OM", "150")>
+    <InlineData("OI", "DocumentID", "T8OI-9", "OI", "T8OM", "10")>
+    <InlineData("OF", "DocumentID", "T8OF-1", "OF1", "T8OF", "40")>
+    <InlineData("OF", "DocumentID", "T8OF-1", "OF2", "T8OF", "90")>
+    <InlineData("OT", "DocumentID", "T8OT-8", "OT1", "T8OF", "10")>
+    <InlineData("OT", "DocumentID", "T8OT-8", "OT2", "T8OF", "90")>
+    <InlineData("OM", "DocumentID", "T8OM-9", "OM", "T8OM", "20")>
+    Public Sub Print_ShowsTheDocumentAndItsLine(code As String, field As String, id As String, choice As String, item As String, value As String)
+        Clear()
+        Receipt()
+        Held()
+        Exec("DELETE FROM IM_tblMove WHERE MRowID LIKE 'T8O_9'")
+        Exec("INSERT INTO IM_tblMove (MRowID) VALUES ('T8OE9'), ('T8OI9')")
+        If code = "OT" Then
+            Exec("INSERT INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, ObjectID, BranchID, TransID, iData, iApp) VALUES ('T8OT8', 'T8OT-8', CURDATE(), '" & Vendor & "', '" & JS_BranchID & "', 'OT', 1, 3)")
+            Exec("REPLACE INTO MM_tblProduct (MRowID, IsNoneVat) VALUES ('T8OT8', 1)")
+            Exec("INSERT INTO MM_tblProductF (RowID, MRowID, MOMRowID, FItemID, UMID, QtyUM, QtyUM1, CostOM, AmtBefVat) VALUES ('T8OT8F', 'T8OT8', 'T8OO1', '" & Item & "', 'CAI', 10, 10, 90, 900)")
+        End If
+        Exec("DELETE FROM MM_tblRequireItem WHERE MRowID = 'T8OR9'")
+        Exec("DELETE FROM MM_tblRequire WHERE MRowID = 'T8OR9'")
+        Exec("INSERT INTO MM_tblRequire (MRowID, RequireID, RequireDate, Memo1, StageID, ObjectID, BranchID, TransID, iApp) VALUES ('T8OR9', 'T8OR-9', CURDATE(), 'Thử', 'T8OS', '" & Vendor & "', '" & JS_BranchID & "', 'OR', 3)")
+        Exec("INSERT INTO MM_tblRequireItem (RowID, MRowID, FItemID, QtyUM1, StoreID) VALUES ('T8OR9I', 'T8OR9', '" & Item & "', 30, 'T8OK')")
+        Dim screen = Session.Open(code)
+        Pick(screen, field, id)
+        If code = "OM" Then
+            Session.Press(screen, "btnPrint")
+        Else
+            OnDialog(Of Form)(Sub(f)
+                                  Session.Enter(f, If(code = "OR", "optPrint", "JS_RadioGroup1"), choice)
+                                  Session.Press(f, "btnPrint")
+                              End Sub, Sub() Session.Press(screen, "btnPrint"))
+        End If
+        Dim preview = Application.OpenForms.OfType(Of Welvotro.FR.FR_frmMaster).Last()
+        Assert.Equal(choice, preview.ParaFR.ReportID)
+        Dim lines = Session.Printed(preview)
+        Assert.Contains(lines, Function(l) l.Contains(id))
+        Assert.Contains(lines, Function(l) l.Split(" "c).Contains(item) AndAlso l.Split(" "c).Contains(value))
     End Sub
 
     ' OM44 by order: what the order still needs sent (200 needed, 150 sent, 10 taken back, 20 moved to another order) and what its
