@@ -59,7 +59,7 @@ Public Class OMTests
         Dim failed As Exception = Nothing
         Dim timer As New Timer With {.Interval = 100}
         AddHandler timer.Tick, Sub()
-                                   Dim f = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible)
+                                   Dim f = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible AndAlso x.Modal)
                                    If f Is Nothing Then Return
                                    timer.Stop()
                                    Try
@@ -273,6 +273,54 @@ Public Class OMTests
         Assert.Contains(Session.Printed(Application.OpenForms.OfType(Of Welvotro.FR.FR_frmMaster).Last()), Function(l) l.Split(" "c).Contains(value))
     End Sub
 
+    ' Each document's print as its screen offers it, on the list's document and the choice of its print dialog (OM's own has none):
+    ' the preview shows the document's number above its line with the item and the value of the template's column.
+    <Theory>
+    <InlineData("OR", "RequireID", "T8OR-9", "OR1", "T8OF", "30")>
+    <InlineData("OR", "RequireID", "T8OR-9", "OR2", "T8OF", "30")>
+    <InlineData("OR", "RequireID", "T8OR-9", "OR3", "T8OF", "30")>
+    <InlineData("OO", "OrderID", "T8OO-1", "OO1", "T8OF", "90")>
+    <InlineData("OO", "OrderID", "T8OO-1", "OO2", "T8OF", "60")>
+    <InlineData("OO", "OrderID", "T8OO-1", "OO3", "T8OF", "100")>
+    <InlineData("OE", "DocumentID", "T8OE-9", "OE", "T8OM", "150")>
+    <InlineData("OI", "DocumentID", "T8OI-9", "OI", "T8OM", "10")>
+    <InlineData("OF", "DocumentID", "T8OF-1", "OF1", "T8OF", "40")>
+    <InlineData("OF", "DocumentID", "T8OF-1", "OF2", "T8OF", "90")>
+    <InlineData("OT", "DocumentID", "T8OT-8", "OT1", "T8OF", "10")>
+    <InlineData("OT", "DocumentID", "T8OT-8", "OT2", "T8OF", "90")>
+    <InlineData("OM", "DocumentID", "T8OM-9", "OM", "T8OM", "20")>
+    Public Sub Print_ShowsTheDocumentAndItsLine(code As String, field As String, id As String, choice As String, item As String, value As String)
+        Clear()
+        Receipt()
+        Held()
+        Exec("DELETE FROM IM_tblMove WHERE MRowID LIKE 'T8O_9'")
+        Exec("INSERT INTO IM_tblMove (MRowID) VALUES ('T8OE9'), ('T8OI9')")
+        If code = "OT" Then
+            Exec("INSERT INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, ObjectID, BranchID, TransID, iData, iApp) VALUES ('T8OT8', 'T8OT-8', CURDATE(), '" & Vendor & "', '" & JS_BranchID & "', 'OT', 1, 3)")
+            Exec("REPLACE INTO MM_tblProduct (MRowID, IsNoneVat) VALUES ('T8OT8', 1)")
+            Exec("INSERT INTO MM_tblProductF (RowID, MRowID, MOMRowID, FItemID, UMID, QtyUM, QtyUM1, CostOM, AmtBefVat) VALUES ('T8OT8F', 'T8OT8', 'T8OO1', '" & Item & "', 'CAI', 10, 10, 90, 900)")
+        End If
+        Exec("DELETE FROM MM_tblRequireItem WHERE MRowID = 'T8OR9'")
+        Exec("DELETE FROM MM_tblRequire WHERE MRowID = 'T8OR9'")
+        Exec("INSERT INTO MM_tblRequire (MRowID, RequireID, RequireDate, Memo1, StageID, ObjectID, BranchID, TransID, iApp) VALUES ('T8OR9', 'T8OR-9', CURDATE(), 'Thử', 'T8OS', '" & Vendor & "', '" & JS_BranchID & "', 'OR', 3)")
+        Exec("INSERT INTO MM_tblRequireItem (RowID, MRowID, FItemID, QtyUM1, StoreID) VALUES ('T8OR9I', 'T8OR9', '" & Item & "', 30, 'T8OK')")
+        Dim screen = Session.Open(code)
+        Pick(screen, field, id)
+        If code = "OM" Then
+            Session.Press(screen, "btnPrint")
+        Else
+            OnDialog(Of Form)(Sub(f)
+                                  Session.Enter(f, If(code = "OR", "optPrint", "JS_RadioGroup1"), choice)
+                                  Session.Press(f, "btnPrint")
+                              End Sub, Sub() Session.Press(screen, "btnPrint"))
+        End If
+        Dim preview = Application.OpenForms.OfType(Of Welvotro.FR.FR_frmMaster).Last()
+        Assert.Equal(choice, preview.ParaFR.ReportID)
+        Dim lines = Session.Printed(preview)
+        Assert.Contains(lines, Function(l) l.Contains(id))
+        Assert.Contains(lines, Function(l) l.Split(" "c).Contains(item) AndAlso l.Split(" "c).Contains(value))
+    End Sub
+
     ' OM44 by order: what the order still needs sent (200 needed, 150 sent, 10 taken back, 20 moved to another order) and what its
     ' vendor holds of it (40 after 80 used and 20 moved), from any kind of store; its print offers the by-order template.
     <Fact>
@@ -421,9 +469,10 @@ Public Class OMTests
 
     ' A new receipt (OF) or return (OT) numbered id of the vendor's order T8OO-1 (40 of it received by T8OF-1), its header filled as
     ' its save asks, the order's lines loaded from the tools; the product's norm takes 2 of the fabric a piece.
-    Private Shared Function ProductDoc(code As String, mode As Integer, id As String) As Form
+    Private Shared Function ProductDoc(code As String, mode As Integer, id As String, Optional more As String = Nothing) As Form
         Clear()
         Receipt()
+        If more IsNot Nothing Then Exec(more)
         Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1, UMID, UMID1, Factor, Factor1, iItem, StoreID) VALUES ('T8OM', 'Vải thử', 'MET', 'MET', 1, 1, 2, 'T8OK')")
         Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('627T8', 'Chi phí thử', 0), ('T8K5', 'Kho thử', 5), ('T8K8', 'Giá vốn thử', 8), ('621T8', 'Nguyên liệu thử', 0)")
         Exec("INSERT IGNORE INTO CL_tblStoreList (StoreID, StoreName1, iStore) VALUES ('T8OG', 'Kho nhà gia công thử', 2)")
@@ -436,6 +485,12 @@ Public Class OMTests
         Exec("REPLACE INTO IM_tblEntryItem (RowID, MRowID, MOMRowID, ItemID, QtyUM1, IsInput) VALUES ('T8OE1M', 'T8OE1', 'T8OO1', 'T8OM', 150, 0)")
         JS_dtAcct = Nothing
         Dim screen = Session.Open(code)
+        ProductFill(screen, code, id)
+        Return screen
+    End Function
+
+    ' The header of a new document of the screen, numbered id (none: the automatic number), and the order's lines it takes.
+    Private Shared Sub ProductFill(screen As Form, code As String, id As String)
         Session.Press(screen, "btnAdd")
         Session.Enter(screen, "txtDocumentID", id)
         Session.Enter(screen, "slkObjectID", Vendor)
@@ -453,8 +508,7 @@ Public Class OMTests
         lines.SetRowCellValue(0, "IvmAcctID", "T8K5")
         lines.SetRowCellValue(0, "OffAcctID", "T8K8")
         lines.SetRowCellValue(0, "VatID", "T8V10")
-        Return screen
-    End Function
+    End Sub
 
     ' The materials of the product lines worked out from the norm (the header button), from the vendor's store.
     Private Shared Sub Materials(screen As Form)
@@ -478,6 +532,33 @@ Public Class OMTests
         Pick(reopened, "DocumentID", "T8OF-2")
         Assert.Equal(Item, CStr(Session.Find(Of GridView)(reopened, "dgvItemF").GetRowCellValue(0, "FItemID")))
         Assert.Equal("T8OM", CStr(Session.Find(Of GridView)(reopened, "dgvItemM").GetRowCellValue(0, "MItemID")))
+    End Sub
+
+    ' OF's order picker on an order of two lines (100 at 90, 40 of it received; 30 in another colour at 20): each line pulled comes
+    ' with its amount.
+    <Fact>
+    Public Sub Product_EachOrderLinePulledHasItsAmount()
+        Dim screen = ProductDoc("OF", 1, "T8OF-3", "INSERT INTO MM_tblOrderF (RowID, MRowID, FItemID, FColorID, UMID, QtyUM, QtyUM1, CostOM, iRow) VALUES ('T8OO1G', 'T8OO1', '" & Item & "', 'T8C', 'CAI', 30, 30, 20, 2)")
+        Dim lines = Session.Find(Of GridView)(screen, "dgvItemF")
+        Assert.Equal("5400 600", String.Join(" ", Enumerable.Range(0, lines.RowCount).Select(Function(i) CDec(lines.GetRowCellValue(i, "AmtBefVat")).ToString("0.##"))))
+    End Sub
+
+    ' OF's number button on two receipts of 20 each on the order: the second takes the number after the first's.
+    <Fact>
+    Public Sub Product_SecondReceiptTakesTheNextNumber()
+        Dim screen = ProductDoc("OF", 1, "")
+        For n = 1 To 2
+            If n = 2 Then ProductFill(screen, "OF", "")
+            Dim lines = Session.Find(Of GridView)(screen, "dgvItemF")
+            lines.SetRowCellValue(0, "QtyUM", 20D)
+            lines.SetRowCellValue(0, "QtyUM1", 20D)
+            Materials(screen)
+            Session.Press(screen, "btnAutoID")
+            Save(screen)
+        Next
+        Dim saved = Rows("SELECT e.DocumentID FROM GA_tblEntry e WHERE e.TransID = 'OF' AND e.MRowID <> 'T8OF1' ORDER BY e.DocumentID")
+        Assert.Equal(2, saved.Length)
+        Assert.Equal(CInt(saved(0).Substring(saved(0).Length - 4)) + 1, CInt(saved(1).Substring(saved(1).Length - 4)))
     End Sub
 
     ' OT: a return of 10 of the product received on the vendor's order, with the 20 of fabric its norm gives, is saved under the
