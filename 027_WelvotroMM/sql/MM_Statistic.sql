@@ -1,6 +1,7 @@
 -- Production statistics (MW, MM_frmStatistic over MM_clsStatistic): a day's run of a machine and shift (MM_tblStatistic), the
 -- quantities made of each production order's products (MM_tblStatisticItem) and the workers' hours (MM_tblStatisticEmp). The lines
--- are staged under the save's SessionID and MM_spStatistic_Save puts them in place of the document's old ones.
+-- are staged under the save's SessionID and MM_spStatistic_Save puts them in place of the document's old ones. TransID (always MW)
+-- and iClosed are what the entry map (AP_tblEntryMap: numbering, entry panel) reads of a document table.
 
 CREATE TABLE MM_tblStatistic (
     MRowID       VARCHAR(20)   NOT NULL PRIMARY KEY,
@@ -15,7 +16,9 @@ CREATE TABLE MM_tblStatistic (
     StopHour     DECIMAL(18,4) NOT NULL DEFAULT 0,
     BranchID     VARCHAR(10)   NOT NULL DEFAULT '',
     IsGroup      BOOLEAN       NOT NULL DEFAULT 0,
+    TransID      VARCHAR(10)   NOT NULL DEFAULT 'MW',
     iApp         TINYINT       NOT NULL DEFAULT 3,
+    iClosed      TINYINT       NOT NULL DEFAULT 0,
     iSource      TINYINT       NOT NULL DEFAULT 0,
     CreatorID    VARCHAR(20)   NOT NULL DEFAULT '',
     CreatedDate  DATETIME      NOT NULL DEFAULT CURRENT_TIMESTAMP,

@@ -1,7 +1,10 @@
 -- MM's documents in the entry map (entry panel, numbering, closing), the production orders as the order pickers list them, and the
 -- grid layouts and find bars of the plan (MP), order (MO) and material clearing (MOC) screens and of the AP dialogs they open.
 INSERT INTO AP_tblEntryMap (TransID, TblName, IDName, DateName) VALUES ('MP', 'MM_tblMaster', 'MasterID', 'MasterDate'),
-('MO', 'MM_tblOrder', 'OrderID', 'OrderDate');
+('MO', 'MM_tblOrder', 'OrderID', 'OrderDate'), ('MR', 'MM_tblRequire', 'RequireID', 'RequireDate'),
+('ME', 'GA_tblEntry', 'DocumentID', 'DocumentDate'), ('MI', 'GA_tblEntry', 'DocumentID', 'DocumentDate'),
+('MF', 'GA_tblEntry', 'DocumentID', 'DocumentDate'), ('MM', 'MM_tblMove', 'DocumentID', 'DocumentDate'),
+('MW', 'MM_tblStatistic', 'DocumentID', 'DocumentDate');
 INSERT INTO CL_tblIDMap (CLID, TblName, KeyName, NameCol) VALUES ('MO', 'MM_vwOrderMO', 'OrderID', 'Memo1');
 INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly, IsCount, IsFilterRow, IsGroupPanel, IsShowFooter) VALUES
 ('MP', N'Kế hoạch triển khai', 1, 1, 1, 0, 1), ('MPT', N'Kế hoạch triển khai: hoạch định', 1, 0, 0, 0, 0),
