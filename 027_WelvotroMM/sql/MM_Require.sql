@@ -153,7 +153,8 @@ BEGIN
 END //
 
 -- The lines of requirement MRowID, or (IsTemp) those staged under the SessionID given as MRowID, with the item's units; Deadline is
--- the delivery date of the sales-order line the line comes from (none: no limit).
+-- the delivery date of the sales-order line the line comes from (none: no limit), and DevDateSO, which MR checks its due date against,
+-- the same date (none: the line's own due date).
 CREATE PROCEDURE MM_spRequireItem_Load(IN MRowID VARCHAR(20), IN IsTemp BOOLEAN)
 BEGIN
     SELECT i.RowID, i.MRowID, i.SOMRowID, i.MPMRowID, i.SODRowID, i.StoreID, i.FItemID, IFNULL(c.ItemName1, '') AS ItemName1,
@@ -161,7 +162,7 @@ BEGIN
            IFNULL(c.UMID1, '') AS UMID1, IFNULL(c.UMID2, '') AS UMID2, IFNULL(c.UMID3, '') AS UMID3, IFNULL(c.Factor1, 1) AS Factor1,
            IFNULL(c.Factor3, 1) AS Factor3, IFNULL(c.iDecUM1, 0) AS iDecUM1, IFNULL(c.iDecUM2, 0) AS iDecUM2, IFNULL(c.iDecUM3, 0) AS iDecUM3,
            i.QtyUM1, i.QtyUM2, i.QtyUM1 * IFNULL(c.Factor3, 0) AS QtyUM3, i.CostUM1, i.CostUM2, i.QtyUM1 * i.CostUM1 AS CostAmt,
-           i.VerID, i.MachineID, i.DateTime1, i.DateTime2, IFNULL(s.DevDate, '9999-12-31') AS Deadline, i.WorkHour, i.Remark1,
+           i.VerID, i.MachineID, i.DateTime1, i.DateTime2, IFNULL(s.DevDate, '9999-12-31') AS Deadline, IFNULL(s.DevDate, i.DateTime2) AS DevDateSO, i.WorkHour, i.Remark1,
            i.Remark2, i.iRow, '' AS FrameID, 0 AS iLocked, '' AS CellHint
       FROM MM_tblRequireItem i LEFT JOIN CL_tblItemList c ON c.ItemID = i.FItemID LEFT JOIN CL_tblItemLot l ON l.LotID = i.LotID
       LEFT JOIN SM_tblOrderItem s ON s.RowID = i.SODRowID
@@ -171,7 +172,7 @@ BEGIN
            t.FColorID, t.FSizeID, t.AbcID, t.LotID, IFNULL(l.LotNo, ''), t.MarginPer, IFNULL(c.UMID1, ''), IFNULL(c.UMID2, ''),
            IFNULL(c.UMID3, ''), IFNULL(c.Factor1, 1), IFNULL(c.Factor3, 1), IFNULL(c.iDecUM1, 0), IFNULL(c.iDecUM2, 0), IFNULL(c.iDecUM3, 0),
            t.QtyUM1, t.QtyUM2, t.QtyUM1 * IFNULL(c.Factor3, 0), t.CostUM1, t.CostUM2, t.QtyUM1 * t.CostUM1, t.VerID, t.MachineID,
-           t.DateTime1, t.DateTime2, IFNULL(s.DevDate, '9999-12-31'), t.WorkHour, t.Remark1, t.Remark2, t.iRow, '', 0, ''
+           t.DateTime1, t.DateTime2, IFNULL(s.DevDate, '9999-12-31'), IFNULL(s.DevDate, t.DateTime2), t.WorkHour, t.Remark1, t.Remark2, t.iRow, '', 0, ''
       FROM MM_tmpRequireItem t LEFT JOIN CL_tblItemList c ON c.ItemID = t.FItemID LEFT JOIN CL_tblItemLot l ON l.LotID = t.LotID
       LEFT JOIN SM_tblOrderItem s ON s.RowID = t.SODRowID
      WHERE IFNULL(IsTemp, 0) AND t.SessionID = MRowID AND t.IsDel = 0
