@@ -1,5 +1,5 @@
 -- The production/outsourcing order reports (MM81-MM89): the orders' product lines (MM_tblOrderF) and material lines (MM_tblOrderM)
--- against what was issued to the orders (IM_tblEntryItem lines out with MOMRowID the order, less lines in), moved between them
+-- against what was issued to the orders (IM_tblEntryItem lines out with MOMRowID the order, less lines in and clearings), moved between them
 -- (MM_tblMoveM) and received from them with the materials used (MM_tblProductF, MM_tblProductM), dated up to Date2 (lists: Date1..Date2).
 -- The orders: iTrans 2 production (MO), 3 outsourcing (OO), else both; iMO 1 not closed by Date2, 2 made Date1..Date2, 3 not closed,
 -- else made by Date2; SOID, MPID, MOID, ObjectID, StageID, RItemID, FItemID, MItemID: '' or '%' all, '<Listed>' the codes picked under
@@ -85,8 +85,8 @@ BEGIN
     CALL MM_spRpt_Out('MM_tmpMOTrialF2', OutputName, IsReturn);
 END //
 
--- The material lines of the orders MM_tmpRptF holds, with what was issued (ME), taken back (MI), moved in less out (MM) and used by
--- the receipts (MF) by Date2, in MM_tmpRptM.
+-- The material lines of the orders MM_tmpRptF holds, with what was issued (ME), taken back (MI: lines in, and what a clearing, the
+-- IE vouchers of SysID MOC, took off the order), moved in less out (MM) and used by the receipts (MF) by Date2, in MM_tmpRptM.
 CREATE PROCEDURE MM_spRpt_Materials(IN Date2 DATE, IN MItemID VARCHAR(50))
 BEGIN
     DROP TEMPORARY TABLE IF EXISTS MM_tmpRptM;
@@ -102,8 +102,8 @@ BEGIN
                            CAST(m.QtyUM1 * m.LossPer / (100 + m.LossPer) AS DECIMAL(18,4)) AS QtyLoss, 0 AS QtyME, 0 AS QtyMI, 0 AS QtyMM, 0 AS QtyMF, 0 AS AmtME
                       FROM MM_tblOrderM m WHERE m.MRowID IN (SELECT f.MOMRowID FROM MM_tmpRptF f)
                     UNION ALL
-                    SELECT i.MOMRowID, i.ItemID, i.ColorID, i.SizeID, 0, 0, IF(i.IsInput, 0, i.QtyUM1), IF(i.IsInput, i.QtyUM1, 0), 0, 0,
-                           IF(i.IsInput, -i.CostAmt, i.CostAmt)
+                    SELECT i.MOMRowID, i.ItemID, i.ColorID, i.SizeID, 0, 0, IF(i.IsInput OR e.SysID = 'MOC', 0, i.QtyUM1),
+                           IF(i.IsInput OR e.SysID = 'MOC', i.QtyUM1, 0), 0, 0, IF(i.IsInput OR e.SysID = 'MOC', -i.CostAmt, i.CostAmt)
                       FROM IM_tblEntryItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID
                      WHERE i.MOMRowID IN (SELECT f.MOMRowID FROM MM_tmpRptF f) AND e.DocumentDate <= Date2
                        AND NOT (i.IsInput AND EXISTS (SELECT 1 FROM MM_tblOrderF p WHERE p.MRowID = i.MOMRowID AND p.FItemID = i.ItemID))
@@ -186,7 +186,7 @@ BEGIN
 END //
 
 -- The lines of the documents dated Date1..Date2 on the orders MM_tmpRptF holds: 1 issued to them (ME, OE) and taken back (MI, OI,
--- negative), 2 the materials their receipts used, 3 the products they received; in MM_tmpRptOut.
+-- and the clearings, MOC: negative), 2 the materials their receipts used, 3 the products they received; in MM_tmpRptOut.
 CREATE PROCEDURE MM_spRpt_Lines(IN Date1 DATE, IN Date2 DATE, IN iKind TINYINT, IN MItemID VARCHAR(50))
 BEGIN
     DROP TEMPORARY TABLE IF EXISTS MM_tmpRptOut;
@@ -197,9 +197,10 @@ BEGIN
            IF(l.ViewF3ID LIKE '%|%|%', SUBSTRING_INDEX(l.ViewF3ID, '|', -1), '') AS FSizeID, e.TransID AS TransGA, e.DocumentID, e.DocumentDate,
            l.ItemID, IFNULL(c.ItemName1, '') AS ItemName1, l.ColorID, l.SizeID, IFNULL(c.UMID1, '') AS UM1Name, l.QtyUM1,
            IFNULL(c.UMID2, '') AS UM2Name, l.QtyUM2, l.CostAmt
-      FROM (SELECT i.MRowID, i.MOMRowID, i.ViewF3ID, i.ItemID, i.ColorID, i.SizeID, IF(i.IsInput, -1, 1) * i.QtyUM1 AS QtyUM1,
-                   IF(i.IsInput, -1, 1) * i.QtyUM2 AS QtyUM2, IF(i.IsInput, -1, 1) * i.CostAmt AS CostAmt
-              FROM IM_tblEntryItem i WHERE iKind = 1 AND i.MOMRowID IN (SELECT f.MOMRowID FROM MM_tmpRptF f)
+      FROM (SELECT i.MRowID, i.MOMRowID, i.ViewF3ID, i.ItemID, i.ColorID, i.SizeID, IF(i.IsInput OR g.SysID = 'MOC', -1, 1) * i.QtyUM1 AS QtyUM1,
+                   IF(i.IsInput OR g.SysID = 'MOC', -1, 1) * i.QtyUM2 AS QtyUM2, IF(i.IsInput OR g.SysID = 'MOC', -1, 1) * i.CostAmt AS CostAmt
+              FROM IM_tblEntryItem i JOIN GA_tblEntry g ON g.MRowID = i.MRowID
+             WHERE iKind = 1 AND i.MOMRowID IN (SELECT f.MOMRowID FROM MM_tmpRptF f)
                AND NOT (i.IsInput AND EXISTS (SELECT 1 FROM MM_tblOrderF p WHERE p.MRowID = i.MOMRowID AND p.FItemID = i.ItemID))
             UNION ALL
             SELECT u.MRowID, u.MOMRowID, u.ViewF3ID, u.MItemID, u.MColorID, u.MSizeID, u.QtyUM1, u.QtyUM2, u.CostAmt
