@@ -36,19 +36,23 @@ BEGIN
     CALL MM_spMaterial_GSS(SessionID);
 END //
 
--- The scanned labels as the receipt's product lines (MM_spProductF_Load answers them with their order's number, MOID).
+-- The scanned labels as the receipt's product lines (MM_spProductF_Load answers them with their order's number, MOID). A label weighed
+-- on an order's product line (SS_spIdentityList_Wget: RdRowID the MM_tblOrderF line) keeps that order, its plan and sales order.
 CREATE PROCEDURE MM_spProductF_GSS(IN SessionID VARCHAR(20), IN TransIV VARCHAR(10))
 BEGIN
     DELETE t FROM MM_tmpProductF t WHERE t.SessionID = SessionID;
     INSERT INTO MM_tmpProductF (SessionID, RowID, MRowID, SOMRowID, MPMRowID, MOMRowID, IRSRowID, SODRowID, FItemID, FColorID, FSizeID, AbcID,
            LotID, QtyUM1, QtyUM2, QtyUM3, StoreID, LocalID, IvmAcctID, ViewF3ID, iRow)
-    SELECT SessionID, LEFT(REPLACE(UUID(), '-', ''), 20), '', IF(s.SOmRowID = '', IFNULL(i.SOMRowID, ''), s.SOmRowID), IFNULL(i.MPMRowID, ''),
-           IFNULL(i.MOMRowID, ''), s.RdRowID, IFNULL(i.SODRowID, ''), l.ItemID, IFNULL(i.ColorID, ''), IFNULL(i.SizeID, ''), s.AbcID, IFNULL(i.LotID, ''),
+    SELECT SessionID, LEFT(REPLACE(UUID(), '-', ''), 20), '', IF(s.SOmRowID = '', COALESCE(i.SOMRowID, f.SOMRowID, ''), s.SOmRowID),
+           COALESCE(i.MPMRowID, f.MPMRowID, ''), COALESCE(i.MOMRowID, f.MRowID, ''), s.RdRowID, COALESCE(i.SODRowID, f.SODRowID, ''), l.ItemID,
+           COALESCE(i.ColorID, f.FColorID, ''), COALESCE(i.SizeID, f.FSizeID, ''), s.AbcID, IFNULL(i.LotID, ''),
            s.QtyUM1, s.QtyUM2, s.QtyUM3, s.StoreID, s.LocalID, IF(s.IvmAcctID = '', IFNULL(c.IvmAcctID, ''), s.IvmAcctID),
-           CONCAT(l.ItemID, '|', IFNULL(i.ColorID, ''), '|', IFNULL(i.SizeID, '')), ROW_NUMBER() OVER (ORDER BY s.CreatedDate, s.IdentityID)
+           CONCAT(l.ItemID, '|', COALESCE(i.ColorID, f.FColorID, ''), '|', COALESCE(i.SizeID, f.FSizeID, '')),
+           ROW_NUMBER() OVER (ORDER BY s.CreatedDate, s.IdentityID)
       FROM SS_tmpIdentity s
       JOIN SS_tblIdentityList l ON l.IdentityID = s.IdentityID
       LEFT JOIN IM_tblRequireItem i ON i.RowID = s.RdRowID
+      LEFT JOIN MM_tblOrderF f ON f.RowID = IF(s.RdRowID = '', l.RdRowID, s.RdRowID)
       LEFT JOIN CL_tblItemList c ON c.ItemID = l.ItemID
      WHERE s.SessionID = SessionID AND s.IsPaused = 0;
     CALL MM_spProductF_Load(SessionID, TRUE);
