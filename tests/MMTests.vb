@@ -129,7 +129,7 @@ Public Class MMTests
     End Sub
 
     ' MOC: an order holds what was issued to it less what its receipts used (10 - 4); the clearing saves that as an IE voucher on the
-    ' order, and the order holds nothing after it.
+    ' order, and the order holds nothing after it: MM82 shows the 10 issued, the 6 cleared taken back and nothing held, MM83 no row.
     <Fact>
     Public Sub MaterialClear_SavesAnOrdersLeftoverAsAVoucherAndTheOrderHoldsNoMore()
         Items()
@@ -140,6 +140,7 @@ Public Class MMTests
         Exec("DELETE FROM MM_tblProductM WHERE MOMRowID = 'T38O3'")
         Exec("DELETE FROM GA_tblEntry WHERE MRowID IN ('T38E3', 'T38E4')")
         Exec("REPLACE INTO MM_tblOrder (MRowID, OrderID, OrderDate, ObjectID, BranchID, TransID) VALUES ('T38O3', 'T38O-3', CURDATE(), 'T38V', '" & JS_BranchID & "', 'MO')")
+        Exec("REPLACE INTO MM_tblOrderF (RowID, MRowID, FItemID, QtyUM1) VALUES ('T38F3', 'T38O3', '" & Product & "', 10)")
         Exec("INSERT INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, TransID) VALUES ('T38E3', 'T38E-3', CURDATE(), 'ME'), ('T38E4', 'T38E-4', CURDATE(), 'MF')")
         Exec("INSERT INTO IM_tblEntryItem (RowID, MRowID, MOMRowID, ItemID, StoreID, QtyUM1, IsInput) VALUES ('T38I3', 'T38E3', 'T38O3', '" & Material & "', 'K1', 10, 0)")
         Exec("INSERT INTO MM_tblProductM (RowID, MRowID, MOMRowID, MItemID, StoreID, QtyUM1) VALUES ('T38U4', 'T38E4', 'T38O3', '" & Material & "', 'K1', 4)")
@@ -157,6 +158,16 @@ Public Class MMTests
         End Using
         Assert.Equal({"IE|MOC|6.0000"}, Rows("SELECT e.TransID, e.SysID, i.QtyUM1 FROM IM_tblEntryItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID WHERE i.MOMRowID = 'T38O3' AND e.SysID = 'MOC'"))
         Assert.Empty(Rows("CALL MM_spMaterialClear_Get('T38O-3', CURDATE())"))
+        For Each code In {"MM82", "MM83"}
+            Dim report = Session.Open(code)
+            Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(report, "AP_PeriodDate1").Date1 = Today
+            Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(report, "AP_PeriodDate1").Date2 = Today
+            Session.Press(report, "btnGrid")
+            Dim rows = Session.Find(Of GridView)(report, "dgbGrid")
+            Dim held = Enumerable.Range(0, rows.RowCount).Where(Function(i) CStr(rows.GetRowCellValue(i, "MOID")) = "T38O-3")
+            If code = "MM83" Then Assert.Empty(held) Else Assert.Equal({"10 6 4 0"}, held.Select(Function(i) String.Join(" ", {"QtyUM1ME", "QtyUM1MI", "QtyUM1MF", "QtyUM1MD"}.Select(Function(c) CDec(rows.GetRowCellValue(i, c)).ToString("0.##")))))
+        Next
+        Exec("DELETE FROM MM_tblOrderF WHERE RowID = 'T38F3'")
     End Sub
 
     ' A receipt's materials are its products' quantity times their norm's materials with the loss (4 x 2.5 x 1.1), from the store
@@ -649,7 +660,7 @@ Public Class MMTests
     End Sub
 
     ' MO's and MR's sales order pickers (their tools' "from the sales order"): of the sales order's lines they offer those of the
-    ' document's stage, and the line picked comes in as the document's product line.
+    ' document's stage, and the line picked comes in as the document's product line; MR saves it with its sales order.
     <Theory>
     <InlineData("MO", "btnCSO", "dgvItemF")>
     <InlineData("MR", "btnSO", "dgvItem")>
@@ -659,6 +670,10 @@ Public Class MMTests
         Exec("UPDATE CL_tblItemList SET StageID = IF(ItemID = '" & Product & "', 'T38S1', 'T38S2') WHERE ItemID IN ('" & Product & "', '" & Material & "')")
         Exec("REPLACE INTO SM_tblOrder (MRowID, OrderID, OrderDate) VALUES ('T38SO', 'T38SO-1', CURDATE())")
         Exec("REPLACE INTO SM_tblOrderItem (RowID, MRowID, ItemID, ColorID, SizeID, QtyUM1, DevDate) VALUES ('T38SD1', 'T38SO', '" & Product & "', '', '', 30, CURDATE()), ('T38SD2', 'T38SO', '" & Material & "', '', '', 20, CURDATE())")
+        Exec("DELETE i, r FROM MM_tblRequire r JOIN MM_tblRequireItem i ON i.MRowID = r.MRowID WHERE i.SODRowID = 'T38SD1'")
+        Exec("INSERT INTO CL_tblObjectList (ObjectID, ObjectName1, IsDepartment) VALUES ('T38W', 'Xưởng thống kê', 1) ON DUPLICATE KEY UPDATE IsDepartment = 1")
+        Exec("INSERT IGNORE INTO CL_tblStoreList (StoreID, StoreName1, iStore) VALUES ('T38K1', 'Kho thử', 0)")
+        JS_dtObject = Nothing : JS_dtStore = Nothing
         Dim screen = Session.Open(code)
         Session.Press(Session.Find(Of Control)(screen, "JS_ActionBar1"), "btnAdd")
         Session.Enter(screen, "cmbStageID", "T38S1")
@@ -681,6 +696,15 @@ Public Class MMTests
         End Try
         Dim lines = Session.Find(Of GridView)(screen, grid)
         Assert.Equal({Product & "|30"}, Enumerable.Range(0, lines.RowCount).Select(Function(i) lines.GetRowCellValue(i, "FItemID") & "|" & CDec(lines.GetRowCellValue(i, "QtyUM1")).ToString("0")))
+        If code <> "MR" Then Return
+        Session.Enter(screen, "cmbObjectID", "T38W")
+        Session.Enter(screen, "txtMemo1", "Yêu cầu theo đơn hàng")
+        lines.SetRowCellValue(0, "StoreID", "T38K1")
+        Using Session.Answer(DialogResult.Cancel)
+            Session.Press(Session.Find(Of Control)(screen, "JS_ActionBar1"), "btnSave")
+        End Using
+        Assert.Equal({"T38SO|30.0000"}, Rows("SELECT i.SOMRowID, i.QtyUM1 FROM MM_tblRequireItem i WHERE i.SODRowID = 'T38SD1'"))
+        Exec("DELETE i, r FROM MM_tblRequire r JOIN MM_tblRequireItem i ON i.MRowID = r.MRowID WHERE i.SODRowID = 'T38SD1'")
     End Sub
 
     ' MO's and MR's plan pickers (their tools' plan number button): the approved plan is listed, its line still to take is offered, split
@@ -1029,5 +1053,141 @@ Public Class MMTests
         Assert.Equal({"1|T5BS|12.00|0.00", "2|T5BM|36.00|360.00"},
                      Rows("SELECT t.iLevel, t.MItemID, ROUND(t.Qty, 2), ROUND(t.CostAmt, 2) FROM z" & JS_OutputName & "_MM_tmpNorm2 t ORDER BY t.SortKey"))
         Exec("DELETE FROM CZ_tblSelectedList WHERE SessionID = 'T5BSES'")
+    End Sub
+
+    ' MF: two receipts of 5 of order T38O-31's products, with the materials their norm takes out of the 50 issued to the order, each
+    ' saved from the screen under an automatic number: the second takes the number after the first's.
+    <Fact>
+    Public Sub Receipt_ASecondReceiptSavesUnderTheNextNumber()
+        Norm()
+        Exec("INSERT INTO CL_tblObjectList (ObjectID, ObjectName1, IsDepartment) VALUES ('T38W', 'Xưởng thống kê', 1) ON DUPLICATE KEY UPDATE IsDepartment = 1")
+        Exec("INSERT IGNORE INTO CL_tblPMStage (StageID, StageName1) VALUES ('T38S1', 'Cắt thử')")
+        Exec("INSERT IGNORE INTO CL_tblStoreList (StoreID, StoreName1, iStore) VALUES ('T38K1', 'Kho thử', 0), ('T38K3', 'Kho xưởng thử', 3)")
+        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('155T38', 'Thành phẩm thử', 5), ('154T38', 'Dở dang thử', 8), ('621T38', 'Chi phí nguyên liệu thử', 0)")
+        For Each id In Rows("SELECT MRowID FROM GA_tblEntry WHERE TransID = 'MF' AND Memo1 LIKE 'T38 nhập%'")
+            Exec("CALL MM_spProduct_Del('" & id & "')")
+        Next
+        Exec("REPLACE INTO MM_tblOrder (MRowID, OrderID, OrderDate, ObjectID, StageID, BranchID, TransID, iApp) VALUES ('T38O31', 'T38O-31', CURDATE(), 'T38W', 'T38S1', '" & JS_BranchID & "', 'MO', 3)")
+        Exec("REPLACE INTO MM_tblOrderF (RowID, MRowID, StoreID, FItemID, QtyUM1, QtyUM2, iRow) VALUES ('T38F31', 'T38O31', 'T38K1', '" & Product & "', 20, 20, 1)")
+        Exec("REPLACE INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, TransID) VALUES ('T38E31', 'T38E-31', CURDATE(), 'ME')")
+        Exec("REPLACE INTO IM_tblEntryItem (RowID, MRowID, MOMRowID, ItemID, StoreID, QtyUM1, IsInput) VALUES ('T38I31', 'T38E31', 'T38O31', '" & Material & "', 'T38K3', 50, 0)")
+        JS_dtAcct = Nothing
+        For k = 1 To 2
+            Dim screen = Session.Open("MF")
+            Session.Press(screen, "btnAdd")
+            Session.Enter(screen, "cmbObjectID", "T38W")
+            Session.Enter(screen, "cmbStageID", "T38S1")
+            Session.Enter(screen, "txtMemo1", "T38 nhập " & k)
+            Session.Enter(screen, "txtMOID", "T38O-31")
+            GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Session.Find(Of Control)(screen, "btnMOID"), {EventArgs.Empty})
+            Dim lines = Session.Find(Of GridView)(screen, "dgvItemF")
+            For Each c In {New With {.F = "QtyUM1", .V = CObj(5D)}, New With {.F = "QtyUM2", .V = CObj(5D)}, New With {.F = "IvmAcctID", .V = CObj("155T38")}, New With {.F = "OffAcctID", .V = CObj("154T38")}}
+                lines.SetRowCellValue(0, c.F, c.V)
+            Next
+            Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabDetail")
+            tabs.GetType().GetMethod("RaiseHeaderButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(tabs, {tabs.CustomHeaderButtons.Cast(Of Object).Single(Function(b) "CalcM".Equals(CObj(b).Tag))})
+            Dim materials = Session.Find(Of GridView)(screen, "dgvItemM")
+            materials.SetRowCellValue(0, "StoreID", "T38K3")
+            materials.SetRowCellValue(0, "IvmAcctID", "155T38")
+            materials.SetRowCellValue(0, "OffAcctID", "621T38")
+            Using Session.Answer(DialogResult.Cancel)
+                Session.Press(screen, "btnSave")
+            End Using
+        Next
+        Dim numbers = Rows("SELECT DocumentID FROM GA_tblEntry WHERE TransID = 'MF' AND Memo1 LIKE 'T38 nhập%' ORDER BY Memo1")
+        For Each id In Rows("SELECT MRowID FROM GA_tblEntry WHERE TransID = 'MF' AND Memo1 LIKE 'T38 nhập%'")
+            Exec("CALL MM_spProduct_Del('" & id & "')")
+        Next
+        For Each q In {"IM_tblEntryItem WHERE MOMRowID = 'T38O31'", "GA_tblEntry WHERE MRowID = 'T38E31'", "MM_tblOrderF WHERE MRowID = 'T38O31'", "MM_tblOrder WHERE MRowID = 'T38O31'"}
+            Exec("DELETE FROM " & q)
+        Next
+        Assert.Equal(2, numbers.Length)
+        Dim tail = Function(n As String) CInt(Text.RegularExpressions.Regex.Match(n, "\d+$").Value)
+        Assert.Equal(numbers(0).Substring(0, numbers(0).Length - 5) & (tail(numbers(0)) + 1).ToString("00000"), numbers(1))
+    End Sub
+
+    ' OF's labels (F10/F11): a label weighed on an order's product line comes in as a receipt line of that order and its sales order.
+    <Fact>
+    Public Sub Receipt_ALabelsLineKeepsTheOrderItWasWeighedOn()
+        Items()
+        Exec("REPLACE INTO MM_tblOrder (MRowID, OrderID, OrderDate, TransID) VALUES ('T38O32', 'T38O-32', CURDATE(), 'OO')")
+        Exec("REPLACE INTO MM_tblOrderF (RowID, MRowID, SOMRowID, SODRowID, FItemID, QtyUM1) VALUES ('T38F32', 'T38O32', 'T38SO9', 'T38SD9', '" & Product & "', 20)")
+        Exec("REPLACE INTO SS_tblIdentityList (IdentityID, TransID, RdRowID, ItemID, QtyUM1) VALUES ('T38L1', 'OF', 'T38F32', '" & Product & "', 7)")
+        Exec("REPLACE INTO SS_tmpIdentity (SessionID, IdentityID, TransID, RdRowID, QtyUM1) VALUES ('T38SS', 'T38L1', 'OF', 'T38F32', 7)")
+        Dim receipt As New MM.MM_clsProduct With {.Trans = New JS_clsTrans With {.TransID = "OF"}, .SessionID = "T38SS"}
+        receipt.ListLoad(" WHERE 1 = 0")
+        receipt.ItemFLoad(False)
+        Assert.Equal("T38O-32", receipt.ItemSS_Get())
+        Assert.Equal({Product & "|T38O32|T38SO9|T38SD9|7"}, receipt.ItemFData.Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r("FItemID"), r("MOMRowID"), r("SOMRowID"), r("SODRowID"), CDec(r("QtyUM1")).ToString("0"))))
+        For Each q In {"SS_tmpIdentity WHERE SessionID = 'T38SS'", "SS_tblIdentityList WHERE IdentityID = 'T38L1'", "MM_tblOrderF WHERE MRowID = 'T38O32'", "MM_tblOrder WHERE MRowID = 'T38O32'"}
+            Exec("DELETE FROM " & q)
+        Next
+    End Sub
+
+    ' The documents' prints preview their lines (each template over the table its print procedure keeps): on OrderReceived's order
+    ' (30 made, 12 received: 18 left), its receipt (12) and issue (50 out of the store), a return of 3, the move of 5, the request of 30,
+    ' the plan of 10 and the product's norm (2.5 a unit with 10 % loss: 2.75), the screen's print, its choice of print, the preview.
+    <Theory>
+    <InlineData("MO", "OrderID", "T38O-11", "MO2", "T38O-11", "18")>
+    <InlineData("MO", "OrderID", "T38O-11", "MO3", "T38O-11", "30")>
+    <InlineData("MF", "DocumentID", "T38E-12", "MF1", "T38E-12", "12")>
+    <InlineData("MF", "DocumentID", "T38E-12", "MF2", "T38E-12", "12")>
+    <InlineData("MR", "RequireID", "T38Q-13", "MR1", "T38Q-13", "30")>
+    <InlineData("MR", "RequireID", "T38Q-13", "MR2", "T38Q-13", "30")>
+    <InlineData("MR", "RequireID", "T38Q-13", "MR3", "T38Q-13", "30")>
+    <InlineData("MN", "FItemID", Product, "MN1", Material, "2.75")>
+    <InlineData("MN", "FItemID", Product, "MN2", Material, "2.75")>
+    <InlineData("MP", "MasterID", "T38P-13", "MP1", Product, "10")>
+    <InlineData("MP", "MasterID", "T38P-13", "MP2", Product, "10")>
+    <InlineData("ME", "DocumentID", "T38E-11", "ME", "T38E-11", "50")>
+    <InlineData("MI", "DocumentID", "T38E-14", "MI", "T38E-14", "3")>
+    <InlineData("MM", "DocumentID", "T38V-13", "MM", "T38V-13", "5")>
+    Public Sub DocumentPrint_PreviewsTheDocumentsLines(code As String, field As String, id As String, report As String, key As String, value As String)
+        OrderReceived()
+        Norm()
+        Exec("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, IsVendor) VALUES ('T38NV', 'Nhà cung cấp thử', 1)")
+        JS_dtObject = Nothing
+        Exec("REPLACE INTO MM_tblProduct (MRowID) VALUES ('T38E12')")
+        Exec("REPLACE INTO IM_tblMove (MRowID) VALUES ('T38E11'), ('T38E14')")
+        Exec("REPLACE INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, TransID) VALUES ('T38E14', 'T38E-14', CURDATE(), 'MI')")
+        Exec("REPLACE INTO IM_tblMoveItem (RowID, MRowID, MOMRowID, ItemID, StoreID1, QtyUM1, iRow) VALUES ('T38M11', 'T38E11', 'T38O11', '" & Material & "', 'K1', 50, 1), ('T38M14', 'T38E14', 'T38O11', '" & Material & "', 'K1', 3, 1)")
+        Exec("REPLACE INTO MM_tblMove (MRowID, DocumentID, DocumentDate, TransID) VALUES ('T38V13', 'T38V-13', CURDATE(), 'MM')")
+        Exec("REPLACE INTO MM_tblMoveM (RowID, MRowID, MOMRowID1, MOMRowID2, MItemID, QtyUM1) VALUES ('T38W13', 'T38V13', 'T38O11', 'T38O13', '" & Material & "', 5)")
+        Exec("REPLACE INTO MM_tblRequire (MRowID, RequireID, RequireDate, TransID, BranchID) VALUES ('T38Q13', 'T38Q-13', CURDATE(), 'MR', '" & JS_BranchID & "')")
+        Exec("REPLACE INTO MM_tblRequireItem (RowID, MRowID, FItemID, QtyUM1) VALUES ('T38I13', 'T38Q13', '" & Product & "', 30)")
+        Exec("REPLACE INTO MM_tblMaster (MRowID, MasterID, MasterDate, BranchID) VALUES ('T38P13', 'T38P-13', CURDATE(), '" & JS_BranchID & "')")
+        Exec("REPLACE INTO MM_tblMasterR (RowID, MRowID, ItemID, QtyUM1) VALUES ('T38R13', 'T38P13', '" & Product & "', 10)")
+        Try
+            Dim screen = Session.Open(code)
+            Dim list = Session.Find(Of GridView)(screen, If(code = "MN", "dgbList", "dgvList"))
+            list.FocusedRowHandle = Enumerable.Range(0, list.RowCount).First(Function(i) CStr(list.GetRowCellValue(i, field)) = id)
+            Application.DoEvents()
+            Dim failed As Exception = Nothing
+            Dim timer As New Timer With {.Interval = 100}
+            AddHandler timer.Tick, Sub()
+                                       Dim f = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.Modal AndAlso x.Visible)
+                                       If f Is Nothing Then Return
+                                       timer.Stop()
+                                       Try
+                                           Session.Enter(f, If(f.Controls.Find("optPrint", True).Length > 0, "optPrint", "JS_RadioGroup1"), report)
+                                           Session.Press(f, "btnPrint")
+                                       Catch ex As Exception
+                                           failed = ex
+                                       End Try
+                                       If f.DialogResult = DialogResult.None Then f.DialogResult = DialogResult.Cancel
+                                   End Sub
+            timer.Start()
+            Session.Press(Session.Find(Of Control)(screen, "JS_ActionBar1"), "btnPrint")
+            timer.Dispose()
+            If failed IsNot Nothing Then Throw failed
+            Dim preview = screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Last()
+            Assert.Contains(Session.Printed(preview), Function(t) t.Contains(key) AndAlso t.Split(" "c).Contains(value))
+        Finally
+            For Each q In {"IM_tblMoveItem WHERE MRowID IN ('T38E11', 'T38E14')", "IM_tblMove WHERE MRowID IN ('T38E11', 'T38E14')", "GA_tblEntry WHERE MRowID = 'T38E14'",
+                           "MM_tblMoveM WHERE MRowID = 'T38V13'", "MM_tblMove WHERE MRowID = 'T38V13'", "MM_tblRequireItem WHERE MRowID = 'T38Q13'", "MM_tblRequire WHERE MRowID = 'T38Q13'"}
+                Exec("DELETE FROM " & q)
+            Next
+            Exec("CALL MM_spMaster_Del('T38P13')")
+        End Try
     End Sub
 End Class
