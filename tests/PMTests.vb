@@ -121,6 +121,21 @@ Public Class PMTests
 
     ' The screen (PI or PT) in add with its header filled and a line of qty of the item at price, as the user enters them.
     Private Shared Function NewReceipt(code As String, qty As Decimal, price As Decimal) As Form
+        Dim screen = NewHeader(code)
+        Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
+        If lines.RowCount = 0 Then GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(screen, {New KeyEventArgs(Keys.F8)})
+        lines.SetRowCellValue(0, "ItemID", Item)
+        lines.SetRowCellValue(0, "StoreID", Store)
+        lines.SetRowCellValue(0, "UMID", "KG")
+        lines.SetRowCellValue(0, "VatID", "T9M10")
+        lines.SetRowCellValue(0, "IvmAcctID", "1561")
+        lines.SetRowCellValue(0, "QtyUM", qty)
+        lines.SetRowCellValue(0, "CostUM", price)
+        Return screen
+    End Function
+
+    ' The screen (PI or PT) in add with its header filled for the vendor.
+    Private Shared Function NewHeader(code As String) As Form
         Dim screen = Session.Open(code)
         Session.Press(screen, "btnAdd")
         For Each box In {"slkObjectID", "slkDebtObjID", "slkStaffID"}
@@ -132,15 +147,6 @@ Public Class PMTests
         For Each acct In {"cmbDebtAcctID=331", "cmbVatAcctID=1331", "cmbTaxImpAcctID=3333", "cmbVatImpAcctID=33312", "cmbEcsAcctID=3332"}
             Session.Enter(screen, acct.Split("="c)(0), acct.Split("="c)(1))
         Next
-        Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
-        If lines.RowCount = 0 Then GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(screen, {New KeyEventArgs(Keys.F8)})
-        lines.SetRowCellValue(0, "ItemID", Item)
-        lines.SetRowCellValue(0, "StoreID", Store)
-        lines.SetRowCellValue(0, "UMID", "KG")
-        lines.SetRowCellValue(0, "VatID", "T9M10")
-        lines.SetRowCellValue(0, "IvmAcctID", "1561")
-        lines.SetRowCellValue(0, "QtyUM", qty)
-        lines.SetRowCellValue(0, "CostUM", price)
         Return screen
     End Function
 
@@ -233,6 +239,34 @@ Public Class PMTests
         Assert.Equal({"100000"}, Rows("SELECT CAST(CostAmt AS UNSIGNED) FROM IM_tblEntryItem WHERE MRowID = '" & receipt & "'"))
         Exec("CALL PM_spReceive_Del('', '" & receipt & "', 'ADMIN')")
         Assert.Equal({"-2"}, Rows("SELECT CAST(IM_fnQtyBal('" & Item & "', '', '', '" & Store & "', '', 1) AS SIGNED)"))
+    End Sub
+
+    ' A return that takes a receipt's line through its picker is refused past that line's 36 (though the stock holds 46), and saves 36.
+    <Fact>
+    Public Sub Return_IsRefusedPastItsReceiptsLine()
+        Clear()
+        Dim receipt = SavedDoc("PI", 36D, 20000D)
+        SavedDoc("PI", 10D, 20000D)
+        Dim line = Rows("SELECT RowID FROM PM_tblReceiveItem WHERE MRowID = '" & receipt & "'")(0)
+        Dim screen = NewHeader("PT")
+        OnDialog(Of Welvotro.PM.PM_frmReturnGPI)(Sub(f)
+                                                     Session.Find(Of GridView)(f, "dgvList").SelectAll()
+                                                     Session.Press(f, "btnGrid")
+                                                     Dim offered = Session.Find(Of JS_GridBand)(f, "dgbItem")
+                                                     offered.CheckSelection.SelectRow(Enumerable.Range(0, offered.RowCount).Single(Function(n) CStr(offered.GetRowCellValue(n, "PODRowID")) = line), True)
+                                                     Session.Press(f, "btnPivot")
+                                                 End Sub, Sub()
+                                                              Dim pick = Session.Find(Of DevExpress.XtraEditors.ButtonEdit)(screen, "txtPIID")
+                                                              pick.PerformClick(pick.Properties.Buttons(0))
+                                                          End Sub)
+        Dim saved = Function() Rows("SELECT CONCAT(ROUND(i.QtyUM), ' ', i.PODRowID) FROM PM_tblReceiveItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID WHERE e.TransID = 'PT' AND e.ObjectID = '" & Vendor & "'")
+        For Each qty In {45, 36}
+            Session.Find(Of GridView)(screen, "dgvItem").SetRowCellValue(0, "QtyUM", qty)
+            Using Session.Answer(DialogResult.Cancel)
+                Session.Press(screen, "btnSave")
+            End Using
+            Assert.Equal(If(qty = 36, {"36 " & line}, New String() {}), saved())
+        Next
     End Sub
 
     ' What a receipt takes of an order line, and a return of a receipt line, leaves the rest to take; the picker's load brings the

@@ -255,17 +255,18 @@ BEGIN
      ORDER BY t.iRow;
 END //
 
--- The staged lines taken from a purchase order (PT: from a receipt) that bring the order line past its quantity, this document's
--- own saved lines left out.
+-- The staged lines taken from a purchase order (PT: from a receipt) that bring the order line (PT: the receipt line) past its
+-- quantity, this document's own saved lines left out.
 CREATE PROCEDURE PM_spReceiveItem_Limit2(IN SessionID VARCHAR(20), IN TransID VARCHAR(10), IN MRowID VARCHAR(20))
 BEGIN
     SELECT t.RowID, t.ItemID, IFNULL(c.ItemName1, '') AS ItemName1, t.UMID, t.QtyUM, o.QtyUM AS QtyLimit
       FROM PM_tmpReceiveItem t
-      JOIN PM_tblOrderItem o ON o.RowID = t.PODRowID
+      JOIN (SELECT d.RowID, d.QtyUM FROM PM_tblOrderItem d WHERE IFNULL(TransID, 'PI') = 'PI'
+            UNION ALL SELECT d.RowID, d.QtyUM FROM PM_tblReceiveItem d WHERE TransID = 'PT') o ON o.RowID = t.PODRowID
       LEFT JOIN CL_tblItemList c ON c.ItemID = t.ItemID
-     WHERE t.SessionID = SessionID AND t.IsDel = 0 AND IFNULL(TransID, 'PI') = 'PI'
+     WHERE t.SessionID = SessionID AND t.IsDel = 0
        AND t.QtyUM + (SELECT IFNULL(SUM(r.QtyUM), 0) FROM PM_tblReceiveItem r JOIN GA_tblEntry e ON e.MRowID = r.MRowID
-                       WHERE r.PODRowID = t.PODRowID AND e.TransID = 'PI' AND r.MRowID <> IFNULL(MRowID, '')) > o.QtyUM
+                       WHERE r.PODRowID = t.PODRowID AND e.TransID = IFNULL(TransID, 'PI') AND r.MRowID <> IFNULL(MRowID, '')) > o.QtyUM
      ORDER BY t.iRow;
 END //
 
