@@ -205,10 +205,16 @@ Public Class PMTests
         End Using
         Assert.Equal({"T9M10 100000"}, Rows("SELECT CONCAT(i.VatID, ' ', CAST(i.BaseAmtBefVat AS UNSIGNED)) FROM PM_tblInvoiceItem i JOIN PM_tblReceiveItem r ON r.RowID = i.RowID WHERE r.MRowID = '" & receipt & "'"))
         Assert.Equal({"1"}, Rows("SELECT IF(PVMRowID = '', 0, 1) FROM PM_tblReceive WHERE MRowID = '" & receipt & "'"))
-        Dim list = Session.Find(Of GridView)(Session.Open("PV"), "dgvList")
+        Dim reopened = Session.Open("PV")
+        Dim list = Session.Find(Of GridView)(reopened, "dgvList")
         Dim invoice = Rows("SELECT PVMRowID FROM PM_tblReceive WHERE MRowID = '" & receipt & "'")(0)
         Dim row = Enumerable.Range(0, list.RowCount).Single(Function(n) CStr(list.GetRowCellValue(n, "MRowID")) = invoice)
         Assert.Equal("100000", CDec(list.GetRowCellValue(row, "BaseAmtAftVat")).ToString("0"))
+        ' Printed, its journal voucher (GJ1) shows its lines under its number: the vendor's credit, set here as its posting writes it.
+        Exec("REPLACE INTO GA_tblEntryDetail (RowID, MRowID, AccountID, Credit, Remark1) VALUES ('T9MPVJ', '" & invoice & "', '331', 100000, 'Hóa đơn thử')")
+        PMTests.Pick(reopened, "MRowID", invoice)
+        Session.Press(reopened, "btnPrint")
+        Assert.Contains(Rows("SELECT DocumentID FROM GA_tblEntry WHERE MRowID = '" & invoice & "'")(0) & " " & Today.ToString("d") & " 331 Phải trả người bán Hóa đơn thử", Preview(reopened, "GJ1"))
     End Sub
 
     ' A receipt line that an invoice bills is not offered to another; deleting the invoice offers it again.
