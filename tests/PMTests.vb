@@ -495,7 +495,7 @@ Public Class PMTests
         Assert.Contains("Nhà cung cấp thử", Print(reopened, "PC2", "FRPMPC201"))
         Assert.Equal({Item & " " & Vendor & " 12000"}, Rows("SELECT CONCAT(ItemID, ' ', VendorID, ' ', ROUND(UnitCost)) FROM `z" & JS_OutputName & "_PM_tmpCompareQuote`"))
     End Sub
-    ' A vendor's price list entered on its screen saves its tier and reopens in the list.
+    ' A vendor's price list entered on its screen saves its tier and reopens in the list; a second one's number button gives the next number.
     <Fact>
     Public Sub PriceList_SavesItsTierAndReopens()
         Clear()
@@ -509,6 +509,11 @@ Public Class PMTests
         Session.Press(reopened, "btnPrint")
         Assert.Equal("PP", reopened.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single().ParaFR.ReportID)
         Assert.Equal({Item & " 10 21000"}, Rows("SELECT CONCAT(ItemID, ' ', ROUND(QtyUM), ' ', ROUND(UnitUM)) FROM `z" & JS_OutputName & "_PM_tmpPriceMatrix`"))
+        Dim number = Rows("SELECT MatrixID FROM PM_tblPriceMatrix WHERE ObjectID = '" & Vendor & "'")(0)
+        Dim second = Session.Open("PP")
+        Session.Press(second, "btnAdd")
+        Click(second, "btnAutoID")
+        Assert.Equal(Left(number, number.Length - 4) & (CInt(Right(number, 4)) + 1).ToString("0000"), Session.Find(Of Control)(second, "txtMatrixID").Text)
     End Sub
 
     ' A request printed as PR1 shows no stock, as PR2 the item's stock now, as PR3 that stock with what the open orders still bring (their
