@@ -1,8 +1,10 @@
 -- Purchase price lists (PM_clsPriceMatrix, PM_frmPriceMatrix): header, lines and the lines a save stages under its SessionID.
+-- TransID (always PP) and iClosed are what the entry map (AP_tblEntryMap: numbering, entry panel, dashboard) reads of a document table.
 
 CREATE TABLE PM_tblPriceMatrix (
     MRowID      VARCHAR(20)  NOT NULL PRIMARY KEY,
     MatrixID    VARCHAR(30)  NOT NULL DEFAULT '',
+    TransID     VARCHAR(10)  NOT NULL DEFAULT 'PP',
     BranchID    VARCHAR(10)  NOT NULL DEFAULT '',
     ObjectID    VARCHAR(50)  NOT NULL DEFAULT '',
     OrglID      VARCHAR(10)  NOT NULL DEFAULT 'VND',
