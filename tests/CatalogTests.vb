@@ -131,6 +131,19 @@ Public Class CatalogTests
         End Using
     End Sub
 
+    ''' <summary>FL names its card by the card's key (CardID) while the code is AssetID: the code changes all the same.</summary>
+    <Fact>
+    Public Sub ReID_ChangesTheCodeOfTheAssetCardThatTheScreenNames()
+        Exec("DELETE FROM FA_tblAssetList WHERE CardID = 'T9FC' OR AssetID IN ('T9FA', 'T9FB')")
+        Exec("INSERT INTO FA_tblAssetList (CardID, AssetID, AssetName1) VALUES ('T9FC', 'T9FA', 'Tài sản đổi mã')")
+        Dim screen = OpenOn("FL", "AssetID", "T9FA")
+        OnDialog(Of Welvotro.AP.CL_frmReID)(Sub(f)
+                                                Session.Enter(f, "txtID2", "T9FB")
+                                                Session.Press(f, "btnSave")
+                                            End Sub, Sub() Session.Press(screen, "btnID"))
+        Assert.Equal({"T9FB"}, Lines("SELECT AssetID FROM FA_tblAssetList WHERE CardID = 'T9FC'"))
+    End Sub
+
     ''' <summary>A workbook of one sheet: a header row and a row of values.</summary>
     Friend Shared Function Workbook(sheet As String, header As String(), values As String()) As String
         Dim file = IO.Path.Combine(IO.Path.GetTempPath(), sheet & ".xlsx")

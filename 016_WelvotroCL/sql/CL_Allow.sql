@@ -178,10 +178,11 @@ BEGIN
 END //
 
 -- Code ID1 becomes ID2 in the catalog and in every table with a column of the key's name; where ID2 is
--- already there (merge), ID1's row goes.
+-- already there (merge), ID1's row goes. A screen may name the row by the catalog's own key (FL: the card's CardID,
+-- while the map names the code column AssetID): the code moved is then that row's.
 CREATE PROCEDURE CL_spIDMove_Move(IN UserID VARCHAR(20), IN CLID VARCHAR(20), IN ID1 VARCHAR(50), IN ID2 VARCHAR(50), IN IsDel BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    DECLARE tbl, k, other VARCHAR(64);
+    DECLARE tbl, k, other, pk VARCHAR(64);
     DECLARE done BOOLEAN DEFAULT 0;
     DECLARE cur CURSOR FOR
         SELECT c.TABLE_NAME FROM information_schema.COLUMNS c JOIN information_schema.TABLES x
@@ -193,6 +194,12 @@ BEGIN
         SIGNAL SQLSTATE '45000' SET MESSAGE_TEXT = 'Danh mục này chưa được khai báo để đổi mã.';
     END IF;
     SET @CL_id1 = ID1, @CL_id2 = ID2;
+    SELECT IF(COUNT(*) = 1, MIN(c.COLUMN_NAME), NULL) INTO pk FROM information_schema.COLUMNS c
+     WHERE c.TABLE_SCHEMA = DATABASE() AND c.TABLE_NAME = tbl AND c.COLUMN_KEY = 'PRI';
+    IF pk <> k THEN
+        SET @CL_sql = CONCAT('SELECT IFNULL((SELECT t.`', k, '` FROM `', tbl, '` t WHERE t.`', pk, '` = ?), ?) INTO @CL_id1');
+        PREPARE CL_stmt FROM @CL_sql; EXECUTE CL_stmt USING @CL_id1, @CL_id1; DEALLOCATE PREPARE CL_stmt;
+    END IF;
     SET @CL_sql = CONCAT('SELECT COUNT(*) INTO @CL_n FROM `', tbl, '` t WHERE t.`', k, '` = ?');
     PREPARE CL_stmt FROM @CL_sql; EXECUTE CL_stmt USING @CL_id2; DEALLOCATE PREPARE CL_stmt;
     IF @CL_n > 0 THEN
