@@ -131,6 +131,35 @@ Public Class CatalogTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ProjectList_SavesAnAmountOfAMillionAndAHalf()
+        Exec("DELETE FROM CL_tblProjectList WHERE ProjectID = 'T9RA'")
+        Using Session.Answer(DialogResult.Yes)
+            Dim screen = Session.Open("CLR")
+            Session.Press(screen, "btnAdd")
+            Session.Enter(screen, "txtProjectID", "T9RA")
+            Session.Enter(screen, "txtProjectName1", "Công trình lớn")
+            Session.Enter(screen, "nudAmount", 1500000D)
+            Session.Press(screen, "btnSave")
+        End Using
+        Assert.Equal({"1500000"}, Lines("SELECT CAST(Amount AS SIGNED) FROM CL_tblProjectList WHERE ProjectID = 'T9RA'"))
+    End Sub
+
+    <Fact>
+    Public Sub ZoneList_RefusesAZoneWithNoCode()
+        Parents()
+        Exec("DELETE FROM CL_tblZoneList WHERE ZoneID = ''")
+        Using Session.Answer(DialogResult.Yes)
+            Dim screen = Session.Open("CLZ")
+            Session.Press(screen, "btnAdd")
+            Session.Enter(screen, "cmbNationID", "T9N")
+            Session.Enter(screen, "txtZoneName1", "Vùng không mã")
+            Session.Press(screen, "btnSave")
+            Assert.Equal(2, CInt(CType(screen, JS_Form).iStatus))
+        End Using
+        Assert.Empty(Lines("SELECT ZoneID FROM CL_tblZoneList WHERE ZoneID = ''"))
+    End Sub
+
     ''' <summary>FL names its card by the card's key (CardID) while the code is AssetID: the code changes all the same.</summary>
     <Fact>
     Public Sub ReID_ChangesTheCodeOfTheAssetCardThatTheScreenNames()

@@ -59,7 +59,7 @@ Public Class CL_frmZoneList
         List.iSave = iStatus
         ' Uses Or, not OrElse, so all three checks run and every empty field shows its error icon
         ' at once, not just the first one.
-        If JS_ErrorValidate(txtNationID, "") Or JS_ErrorValidate(txtZoneName1, "") Or JS_ErrorValidate(cmbNationID, "") Then Return False
+        If JS_ErrorValidate(txtZoneID, "") Or JS_ErrorValidate(txtZoneName1, "") Or JS_ErrorValidate(cmbNationID, "") Then Return False
         If List.ListExists Then
             JS_ErrorPro.SetIconAlignment(txtZoneID, ErrorIconAlignment.MiddleLeft)
             JS_ErrorPro.SetError(txtZoneID, "Mã khu vực bị trùng.")

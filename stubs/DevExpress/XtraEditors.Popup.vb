@@ -707,6 +707,21 @@ Namespace DevExpress.XtraEditors
         End Property
         Public Overrides Sub ShowPopup()
         End Sub
+        Public Sub New()
+            AddHandler DataBindings.CollectionChanged, AddressOf Bindings_CollectionChanged
+        End Sub
+        ''' A binding on Text reads back the number its formatted text shows ("1,500,000.00"), group separators and all,
+        ''' as the framework's parse of a number takes it (Mono's converter refuses the separators).
+        Private Sub Bindings_CollectionChanged(sender As Object, e As CollectionChangeEventArgs)
+            Dim b = TryCast(e.Element, Binding)
+            If e.Action = CollectionChangeAction.Add AndAlso b IsNot Nothing AndAlso b.PropertyName = "Text" Then AddHandler b.Parse, AddressOf Text_Parse
+        End Sub
+        Private Sub Text_Parse(sender As Object, e As ConvertEventArgs)
+            Dim kind = Type.GetTypeCode(e.DesiredType), d As Decimal
+            If kind >= TypeCode.SByte AndAlso kind <= TypeCode.Decimal AndAlso Decimal.TryParse(Convert.ToString(e.Value), Globalization.NumberStyles.Any, Globalization.CultureInfo.CurrentCulture, d) Then
+                e.Value = Convert.ChangeType(d, e.DesiredType)
+            End If
+        End Sub
         Public Event ValueChanged As EventHandler
         Protected Overrides Sub OnEditValueChanged()
             MyBase.OnEditValueChanged()
