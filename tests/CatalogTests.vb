@@ -54,7 +54,7 @@ Public Class CatalogTests
         Exec("INSERT IGNORE INTO CL_tblProvinceList (ProvinceID, ProvinceName, ZoneID) VALUES ('T9P', 'Tỉnh thử', 'T9Z')")
         Exec("INSERT IGNORE INTO CL_tblPMStage (StageID, StageName1) VALUES ('T9S', 'Công đoạn thử')")
         Exec("INSERT IGNORE INTO CL_tblItemUM (UMID, UMName1) VALUES ('T9U', 'Cái')")
-        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('T91', 'Tài khoản thử', 4), ('T93', 'Phải thu thử', 2), ('T97', 'Chi phí thử', 7)")
+        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('T91', 'Tài khoản thử', 4), ('T93', 'Phải thu thử', 3), ('T97', 'Chi phí thử', 7)")
         Exec("INSERT IGNORE INTO CL_tblVatList (VatID, VatName1, IsOutput) VALUES ('T9V0', 'Thuế vào', 0), ('T9V1', 'Thuế ra', 1)")
         Exec("INSERT IGNORE INTO CL_tblStoreList (StoreID, StoreName1, BranchID, iStore) VALUES ('T9K1', 'Kho vật tư', '" & JS_BranchID & "', 1)")
         Exec("INSERT IGNORE INTO CL_tblItemGrp (ItemGrpID, ItemGrpName1) VALUES ('A9G0', 'Nhóm thử')")

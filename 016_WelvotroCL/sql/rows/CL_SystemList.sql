@@ -1,7 +1,9 @@
--- Start-up rows: CL's code lists (iAccount: the kinds of account that the other parts' account filters name by number).
+-- Start-up rows: CL's code lists (iAccount: the kinds of account that the other parts' account filters name by number;
+-- 3 the debt accounts kept by object, receivable and payable alike, that DM's documents and reports read; 2 the other debt accounts,
+-- which the debt pickers offer beside them and only the vendor sets: CL_frmAccountList leaves 2 out for the user).
 INSERT INTO AP_tblSystemList (FilterID, CodeID, CodeName1, CodeName2, iRow) VALUES
-('iAccount', '0', N'Hàng tồn kho', 'Inventory', 1), ('iAccount', '1', N'Tiền', 'Cash and bank', 2), ('iAccount', '2', N'Phải thu', 'Receivable', 3),
-('iAccount', '3', N'Phải trả', 'Payable', 4), ('iAccount', '4', N'Thuế GTGT', 'VAT', 5), ('iAccount', '5', N'Thành phẩm', 'Finished goods', 6),
+('iAccount', '0', N'Hàng tồn kho', 'Inventory', 1), ('iAccount', '1', N'Tiền', 'Cash and bank', 2), ('iAccount', '2', N'Công nợ khác', 'Other debts', 3),
+('iAccount', '3', N'Công nợ theo đối tượng', 'Debts by object', 4), ('iAccount', '4', N'Thuế GTGT', 'VAT', 5), ('iAccount', '5', N'Thành phẩm', 'Finished goods', 6),
 ('iAccount', '6', N'Doanh thu', 'Revenue', 7), ('iAccount', '7', N'Chi phí', 'Expense', 8), ('iAccount', '8', N'Chi phí SXKD dở dang', 'Work in progress', 9),
 ('iAccount', '9', N'Khác', 'Other', 10);
 -- The other code lists of CL's screens (item, store, import/export mode, purchase type, payment day rules, VAT forms and groups, auto-code parts).
