@@ -105,7 +105,7 @@ Public Class CatalogTests
     <InlineData("CLIG", "CL_tblItemGrp", "txtItemGrpID", "T9IG", "txtItemGrpName1", "cmbiItem=0;cmbUMID=T9U;cmbUMID1=T9U;cmbUMID2=T9U;cmbUMID3=T9U;cmbStoreID=T9K1;cmbIvmAcctID=T97;cmbOffAcctID=T97;cmbCostAcctID=T97;cmbSaleAcctID=T97;cmbVatID1=T9V0;cmbVatID2=T9V1")>
     <InlineData("CLIL", "CL_tblItemLot", "txtLotID", "T9LOT", "txtLotNo", "cmbItemID=T9I0;cmbObjMfdID=T9O0;cldMfdDate=2026-01-01;cldExpDate=2027-01-01")>
     <InlineData("CLHH", "CL_tblHospitalList", "txtHospitalID", "T9HH", "txtHospitalName", "cmbProvinceID=T9P")>
-    Public Sub Catalog_AddsTheRowAndItComesBackOnReopen(code As String, table As String, keyBox As String, key As String, nameBox As String, more As String)
+    Public Sub Catalog_AddsTheRowThatComesBackOnReopenAndInItsPrint(code As String, table As String, keyBox As String, key As String, nameBox As String, more As String)
         Parents()
         Dim keyField = keyBox.Substring(3), nameField = nameBox.Substring(3)
         Exec("DELETE FROM " & table & " WHERE " & keyField & " = '" & key & "'")
@@ -128,7 +128,39 @@ Public Class CatalogTests
             End If
             Dim grid = ListGrid(screen)
             Assert.Equal("Tên " & code, grid.GetRowCellValue(RowOf(grid, keyField, key), nameField))
+            If code = "CLIL" Then Return ' the lot list prints nothing
+            Assert.Contains(PrintOf(screen), Function(l) l.Contains(key) AndAlso l.Contains("Tên " & code))
         End Using
+    End Sub
+
+    ''' <summary>Presses the action bar's Print and returns the lines that the preview shows.</summary>
+    Private Shared Function PrintOf(screen As Form) As String()
+        Session.Press(Session.Find(Of Control)(screen, "JS_ActionBar1"), "btnPrint")
+        Return Session.Printed(screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single())
+    End Function
+
+    <Fact>
+    Public Sub ItemList_PrintsTheItemsBarcodeLabelAndProperties()
+        Exec("DELETE FROM CL_tblItemList WHERE ItemID IN ('T9PA', 'T9PB')")
+        Exec("INSERT INTO CL_tblItemList (ItemID, ItemName1, ItemGrpID, Barcode) VALUES ('T9PA', 'Hàng in A', 'T9PG', ''), ('T9PB', 'Hàng in B', 'T9PG', '8930000000024')")
+        Exec("INSERT IGNORE INTO CL_tblItemBar (Barcode, ItemID) VALUES ('8930000000024', 'T9PB')")
+        Exec("INSERT IGNORE INTO CL_tblItemGrpV (ItemGrpID, ProperID, IsSelected, iRow) VALUES ('T9PG', 'L1', 1, 1)")
+        Dim screen = OpenOn("CLI", "ItemID", "T9P*")
+        Dim grid = ListGrid(screen)
+        grid.FocusedRowHandle = RowOf(grid, "ItemID", "T9PB")
+        Application.DoEvents()
+        Dim page = Sub(tabs As String, shown As String) Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, tabs).SelectedTabPage = Session.Find(Of DevExpress.XtraTab.XtraTabPage)(screen, shown)
+        Dim printed = Function(button As String)
+                          Session.Press(screen, button)
+                          Return Session.Printed(screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Last())
+                      End Function
+        page("tabList", "pageItem")
+        page("tabItem", "pageBasic")
+        Using Session.Answer(DialogResult.OK)
+            Assert.Contains(printed("btnBarPrt"), Function(l) l.StartsWith("8930000000024 T9PB Hàng in B"))
+        End Using
+        page("tabItem", "pageProp")
+        Assert.Contains(printed("btnPrint"), Function(l) l.StartsWith("T9PB Hàng in B Danh sách 1"))
     End Sub
 
     <Fact>
@@ -411,15 +443,6 @@ Public Class CatalogTests
     End Sub
 
     <Fact>
-    Public Sub AccountList_PrintsTheChartOfAccounts()
-        Parents()
-        Dim screen = Session.Open("CLA")
-        Session.Press(screen, "btnPrint")
-        Dim report = screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single()
-        Assert.Equal("FRCLA01", Session.Find(Of Control)(report, "lblMRowID").Text)
-    End Sub
-
-    <Fact>
     Public Sub ItemProperties_AddsAValueToTheFirstListAndItComesBackOnReopen()
         Exec("DELETE FROM CL_tblItemProV WHERE ProperID = 'L1' AND ValueID = 'T9V'")
         Dim screen = Session.Open("CLIPR")
@@ -437,6 +460,7 @@ Public Class CatalogTests
         Dim screen = Session.Open("CLHS")
         Assert.True(RowOf(Session.Find(Of GridView)(screen, "dgvList"), "SexID", "F") >= 0)
         Assert.False(Session.Find(Of Button)(screen, "btnAdd").Enabled)
+        Assert.Contains(PrintOf(screen), Function(l) l.StartsWith("F "))
     End Sub
 
     ''' <summary>Opens the mapping screen and finds the finished good A9P7 by its code, as the find bar asks.</summary>
@@ -530,6 +554,7 @@ Public Class CatalogTests
         Assert.Equal(2, parts.RowCount)
         Assert.Equal("VT", parts.GetRowCellValue(0, "AutoText"))
         Assert.Equal(3, CInt(parts.GetRowCellValue(1, "AutoType")))
+        Assert.Contains(PrintOf(screen), Function(l) l.StartsWith("T9W Quy tắc thử"))
     End Sub
 
     Private Shared Function Lines(sql As String) As String()

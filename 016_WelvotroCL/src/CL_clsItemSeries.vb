@@ -208,7 +208,7 @@ Public Class CL_clsItemSeries
     Public Sub ListPrint()
         Dim iPara As JS_ParaFR = New JS_ParaFR
         With iPara
-            .ReportID = "CLIR"
+            .ReportID = "CLID"
         End With
         FR.MenuFR.ReportShow(iPara)
     End Sub

@@ -151,7 +151,7 @@ Public Class CL_clsQuitList
 
     Public Sub ListPrint()
         Dim Para As JS_ParaFR = New JS_ParaFR
-        Para.ReportID = "CLHS"
+        Para.ReportID = "CLHQ"
         ReportShow(Para)
     End Sub
 End Class
