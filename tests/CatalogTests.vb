@@ -54,7 +54,7 @@ Public Class CatalogTests
         Exec("INSERT IGNORE INTO CL_tblProvinceList (ProvinceID, ProvinceName, ZoneID) VALUES ('T9P', 'Tỉnh thử', 'T9Z')")
         Exec("INSERT IGNORE INTO CL_tblPMStage (StageID, StageName1) VALUES ('T9S', 'Công đoạn thử')")
         Exec("INSERT IGNORE INTO CL_tblItemUM (UMID, UMName1) VALUES ('T9U', 'Cái')")
-        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('T91', 'Tài khoản thử', 4), ('T93', 'Phải thu thử', 2), ('T97', 'Chi phí thử', 7)")
+        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('T91', 'Tài khoản thử', 4), ('T93', 'Phải thu thử', 3), ('T97', 'Chi phí thử', 7)")
         Exec("INSERT IGNORE INTO CL_tblVatList (VatID, VatName1, IsOutput) VALUES ('T9V0', 'Thuế vào', 0), ('T9V1', 'Thuế ra', 1)")
         Exec("INSERT IGNORE INTO CL_tblStoreList (StoreID, StoreName1, BranchID, iStore) VALUES ('T9K1', 'Kho vật tư', '" & JS_BranchID & "', 1)")
         Exec("INSERT IGNORE INTO CL_tblItemGrp (ItemGrpID, ItemGrpName1) VALUES ('A9G0', 'Nhóm thử')")
@@ -105,7 +105,7 @@ Public Class CatalogTests
     <InlineData("CLIG", "CL_tblItemGrp", "txtItemGrpID", "T9IG", "txtItemGrpName1", "cmbiItem=0;cmbUMID=T9U;cmbUMID1=T9U;cmbUMID2=T9U;cmbUMID3=T9U;cmbStoreID=T9K1;cmbIvmAcctID=T97;cmbOffAcctID=T97;cmbCostAcctID=T97;cmbSaleAcctID=T97;cmbVatID1=T9V0;cmbVatID2=T9V1")>
     <InlineData("CLIL", "CL_tblItemLot", "txtLotID", "T9LOT", "txtLotNo", "cmbItemID=T9I0;cmbObjMfdID=T9O0;cldMfdDate=2026-01-01;cldExpDate=2027-01-01")>
     <InlineData("CLHH", "CL_tblHospitalList", "txtHospitalID", "T9HH", "txtHospitalName", "cmbProvinceID=T9P")>
-    Public Sub Catalog_AddsTheRowAndItComesBackOnReopen(code As String, table As String, keyBox As String, key As String, nameBox As String, more As String)
+    Public Sub Catalog_AddsTheRowThatComesBackOnReopenAndInItsPrint(code As String, table As String, keyBox As String, key As String, nameBox As String, more As String)
         Parents()
         Dim keyField = keyBox.Substring(3), nameField = nameBox.Substring(3)
         Exec("DELETE FROM " & table & " WHERE " & keyField & " = '" & key & "'")
@@ -128,7 +128,81 @@ Public Class CatalogTests
             End If
             Dim grid = ListGrid(screen)
             Assert.Equal("Tên " & code, grid.GetRowCellValue(RowOf(grid, keyField, key), nameField))
+            If code = "CLIL" Then Return ' the lot list prints nothing
+            Assert.Contains(PrintOf(screen), Function(l) l.Contains(key) AndAlso l.Contains("Tên " & code))
         End Using
+    End Sub
+
+    ''' <summary>Presses the action bar's Print and returns the lines that the preview shows.</summary>
+    Private Shared Function PrintOf(screen As Form) As String()
+        Session.Press(Session.Find(Of Control)(screen, "JS_ActionBar1"), "btnPrint")
+        Return Session.Printed(screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single())
+    End Function
+
+    <Fact>
+    Public Sub ItemList_PrintsTheItemsBarcodeLabelAndProperties()
+        Exec("DELETE FROM CL_tblItemList WHERE ItemID IN ('T9PA', 'T9PB')")
+        Exec("INSERT INTO CL_tblItemList (ItemID, ItemName1, ItemGrpID, Barcode) VALUES ('T9PA', 'Hàng in A', 'T9PG', ''), ('T9PB', 'Hàng in B', 'T9PG', '8930000000024')")
+        Exec("INSERT IGNORE INTO CL_tblItemBar (Barcode, ItemID) VALUES ('8930000000024', 'T9PB')")
+        Exec("INSERT IGNORE INTO CL_tblItemGrpV (ItemGrpID, ProperID, IsSelected, iRow) VALUES ('T9PG', 'L1', 1, 1)")
+        Dim screen = OpenOn("CLI", "ItemID", "T9P*")
+        Dim grid = ListGrid(screen)
+        grid.FocusedRowHandle = RowOf(grid, "ItemID", "T9PB")
+        Application.DoEvents()
+        Dim page = Sub(tabs As String, shown As String) Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, tabs).SelectedTabPage = Session.Find(Of DevExpress.XtraTab.XtraTabPage)(screen, shown)
+        Dim printed = Function(button As String)
+                          Session.Press(screen, button)
+                          Return Session.Printed(screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Last())
+                      End Function
+        page("tabList", "pageItem")
+        page("tabItem", "pageBasic")
+        Using Session.Answer(DialogResult.OK)
+            Assert.Contains(printed("btnBarPrt"), Function(l) l.StartsWith("8930000000024 T9PB Hàng in B"))
+        End Using
+        page("tabItem", "pageProp")
+        Assert.Contains(printed("btnPrint"), Function(l) l.StartsWith("T9PB Hàng in B Danh sách 1"))
+    End Sub
+
+    <Fact>
+    Public Sub ProjectList_SavesAnAmountOfAMillionAndAHalf()
+        Exec("DELETE FROM CL_tblProjectList WHERE ProjectID = 'T9RA'")
+        Using Session.Answer(DialogResult.Yes)
+            Dim screen = Session.Open("CLR")
+            Session.Press(screen, "btnAdd")
+            Session.Enter(screen, "txtProjectID", "T9RA")
+            Session.Enter(screen, "txtProjectName1", "Công trình lớn")
+            Session.Enter(screen, "nudAmount", 1500000D)
+            Session.Press(screen, "btnSave")
+        End Using
+        Assert.Equal({"1500000"}, Lines("SELECT CAST(Amount AS SIGNED) FROM CL_tblProjectList WHERE ProjectID = 'T9RA'"))
+    End Sub
+
+    <Fact>
+    Public Sub ZoneList_RefusesAZoneWithNoCode()
+        Parents()
+        Exec("DELETE FROM CL_tblZoneList WHERE ZoneID = ''")
+        Using Session.Answer(DialogResult.Yes)
+            Dim screen = Session.Open("CLZ")
+            Session.Press(screen, "btnAdd")
+            Session.Enter(screen, "cmbNationID", "T9N")
+            Session.Enter(screen, "txtZoneName1", "Vùng không mã")
+            Session.Press(screen, "btnSave")
+            Assert.Equal(2, CInt(CType(screen, JS_Form).iStatus))
+        End Using
+        Assert.Empty(Lines("SELECT ZoneID FROM CL_tblZoneList WHERE ZoneID = ''"))
+    End Sub
+
+    ''' <summary>FL names its card by the card's key (CardID) while the code is AssetID: the code changes all the same.</summary>
+    <Fact>
+    Public Sub ReID_ChangesTheCodeOfTheAssetCardThatTheScreenNames()
+        Exec("DELETE FROM FA_tblAssetList WHERE CardID = 'T9FC' OR AssetID IN ('T9FA', 'T9FB')")
+        Exec("INSERT INTO FA_tblAssetList (CardID, AssetID, AssetName1) VALUES ('T9FC', 'T9FA', 'Tài sản đổi mã')")
+        Dim screen = OpenOn("FL", "AssetID", "T9FA")
+        OnDialog(Of Welvotro.AP.CL_frmReID)(Sub(f)
+                                                Session.Enter(f, "txtID2", "T9FB")
+                                                Session.Press(f, "btnSave")
+                                            End Sub, Sub() Session.Press(screen, "btnID"))
+        Assert.Equal({"T9FB"}, Lines("SELECT AssetID FROM FA_tblAssetList WHERE CardID = 'T9FC'"))
     End Sub
 
     ''' <summary>A workbook of one sheet: a header row and a row of values.</summary>
@@ -369,15 +443,6 @@ Public Class CatalogTests
     End Sub
 
     <Fact>
-    Public Sub AccountList_PrintsTheChartOfAccounts()
-        Parents()
-        Dim screen = Session.Open("CLA")
-        Session.Press(screen, "btnPrint")
-        Dim report = screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single()
-        Assert.Equal("FRCLA01", Session.Find(Of Control)(report, "lblMRowID").Text)
-    End Sub
-
-    <Fact>
     Public Sub ItemProperties_AddsAValueToTheFirstListAndItComesBackOnReopen()
         Exec("DELETE FROM CL_tblItemProV WHERE ProperID = 'L1' AND ValueID = 'T9V'")
         Dim screen = Session.Open("CLIPR")
@@ -395,6 +460,7 @@ Public Class CatalogTests
         Dim screen = Session.Open("CLHS")
         Assert.True(RowOf(Session.Find(Of GridView)(screen, "dgvList"), "SexID", "F") >= 0)
         Assert.False(Session.Find(Of Button)(screen, "btnAdd").Enabled)
+        Assert.Contains(PrintOf(screen), Function(l) l.StartsWith("F "))
     End Sub
 
     ''' <summary>Opens the mapping screen and finds the finished good A9P7 by its code, as the find bar asks.</summary>
@@ -488,6 +554,7 @@ Public Class CatalogTests
         Assert.Equal(2, parts.RowCount)
         Assert.Equal("VT", parts.GetRowCellValue(0, "AutoText"))
         Assert.Equal(3, CInt(parts.GetRowCellValue(1, "AutoType")))
+        Assert.Contains(PrintOf(screen), Function(l) l.StartsWith("T9W Quy tắc thử"))
     End Sub
 
     Private Shared Function Lines(sql As String) As String()
