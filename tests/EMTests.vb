@@ -255,6 +255,68 @@ Public Class EMTests
     End Sub
 
     <Fact>
+    Public Sub Order_StepsFromTheWorkAndPickedKeepTheirPositionOnReopen()
+        Exec("DELETE FROM EM_tblDocDetail WHERE Kind = 'EO' AND MRowID IN (SELECT MRowID FROM EM_tblOrder WHERE StaffID = 'T9ES5')")
+        Exec("DELETE FROM EM_tblOrder WHERE StaffID = 'T9ES5'")
+        Exec("DELETE FROM EM_tblWorkDetail WHERE WorkID = 'T9W5'")
+        Exec("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, IsDepartment, IsEmployee) VALUES ('T9ED5', 'Tổ bảo trì 5', 1, 0), ('T9ES5', 'Thợ 5', 0, 1)")
+        Exec("INSERT IGNORE INTO EM_tblCategory (MacCateID, MacCateName1, IsMaint) VALUES ('T9EC', 'Máy bảo trì thử', 1)")
+        Exec("INSERT IGNORE INTO EM_tblModel (ModelID, ModelName1, MacCateID) VALUES ('T9EM5', 'Model 5', 'T9EC')")
+        Exec("INSERT IGNORE INTO EM_tblMachine (MachineID, MachineName1, ModelID) VALUES ('T9E5', 'Máy E5', 'T9EM5')")
+        Exec("INSERT IGNORE INTO EM_tblStructure (ChildID, ModelID, ChildText1, iRow) VALUES ('T9N51', 'T9EM5', 'Trục chính', 1), ('T9N52', 'T9EM5', 'Ổ bi', 2)")
+        Exec("INSERT IGNORE INTO EM_tblService (ServiceID, ServiceName1) VALUES ('GSV1', 'Vệ sinh'), ('GSV2', 'Thay dầu')")
+        Exec("INSERT IGNORE INTO EM_tblWork (WorkID, WorkName1, ModelID) VALUES ('T9W5', 'Bảo dưỡng 5', 'T9EM5')")
+        Exec("INSERT INTO EM_tblWorkDetail (WorkID, ServiceID, StructureID, iStaff, iRow) VALUES ('T9W5', 'GSV1', 'T9N52', 1, 1)")
+        JS_dtObject = Nothing
+        Dim screen = Session.Open("EO")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "slkObjectID", "T9ED5")
+        Session.Enter(screen, "slkModelID", "T9EM5")
+        Session.Enter(screen, "txtWorkID", "T9W5")
+        Session.Enter(screen, "slkStaffID", "T9ES5")
+        Session.Enter(screen, "txtMemo1", "Lệnh hai bước")
+        Session.Find(Of DevExpress.Utils.FlyoutPanel)(screen, "flpTools").ShowPopup()
+        Session.Press(screen, "btnWork")
+        ' The second step is typed, its position picked from the model's structure (its first node).
+        Dim steps = Session.Find(Of JS_GridView)(screen, "dgvDetail")
+        Dim order = ListOf(Of EM_clsOrder)(screen)
+        order.DetailNew()
+        steps.SetRowCellValue(1, "ServiceID", "GSV2")
+        steps.FocusedRowHandle = 1
+        steps.FocusedColumn = steps.Columns("StructureText")
+        steps.ShowEditor()
+        Application.DoEvents()
+        Dim box = Session.Find(Of Control)(screen, "dgcDetail").Controls(0).Controls.OfType(Of DevExpress.XtraEditors.ButtonEdit).Single(Function(b) b.Visible)
+        Dim pick As New Timer With {.Interval = 200}
+        AddHandler pick.Tick, Sub()
+                                  Dim f = Application.OpenForms.OfType(Of EM_frmStructure).FirstOrDefault(Function(x) x.Visible)
+                                  If f Is Nothing Then Return
+                                  pick.Stop()
+                                  ' The picker loads the model's tree when it is activated, as the window system does on showing it.
+                                  GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f, {EventArgs.Empty})
+                                  Session.Press(f, "btnSelect")
+                              End Sub
+        pick.Start()
+        box.PerformClick(box.Properties.Buttons(1))
+        pick.Dispose()
+        steps.CloseEditor()
+        order.MacNew()
+        Dim macs = Session.Find(Of JS_GridView)(screen, "dgvMac")
+        macs.SetRowCellValue(0, "MachineID", "T9E5")
+        macs.SetRowCellValue(0, "WorkDate", Session.Find(Of JS_DateEdit)(screen, "cldOrderDate").DateTime)
+        Using Session.Answer(DialogResult.OK)
+            Session.Press(screen, "btnSave")
+        End Using
+        Assert.Equal("GSV1|T9N52 GSV2|T9N51", Value("SELECT GROUP_CONCAT(d.ServiceID, '|', d.StructureID ORDER BY d.iRow SEPARATOR ' ') FROM EM_tblDocDetail d " &
+                                                    "JOIN EM_tblOrder o ON o.MRowID = d.MRowID WHERE d.Kind = 'EO' AND o.StaffID = 'T9ES5'"))
+
+        Dim again = ListOf(Of EM_clsOrder)(Session.Open("EO"))
+        again.ListBind.Position = again.ListData.Rows.IndexOf(again.ListData.Rows.Cast(Of DataRow).Single(Function(r) CStr(r("StaffID")) = "T9ES5"))
+        again.DetailLoad()
+        Assert.Equal({"GSV1|Ổ bi|T9EM5", "GSV2|Trục chính|T9EM5"}, again.DetailData.Rows.Cast(Of DataRow).Select(Function(r) r("ServiceID") & "|" & r("StructureText") & "|" & r("ModelID")).ToArray())
+    End Sub
+
+    <Fact>
     Public Sub Result_SavedOnItsScreenForAnOrdersMachineReopens()
         Exec("DELETE FROM EM_tblResult WHERE MachineID = 'T9E3'")
         Exec("INSERT IGNORE INTO EM_tblCategory (MacCateID, MacCateName1, IsMaint) VALUES ('T9EC', 'Máy bảo trì thử', 1)")

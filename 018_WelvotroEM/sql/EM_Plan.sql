@@ -247,9 +247,9 @@ END //
 
 CREATE PROCEDURE EM_spDocDetail_Load(IN Kind VARCHAR(2), IN MRowID VARCHAR(20), IN IsTemp BOOLEAN)
 BEGIN
-    SELECT d.ServiceID, IFNULL(s.ServiceName1, '') AS ServiceName1, d.StructureID, '' AS StructureText, d.iStaff, d.Duration,
-           d.Remark1, d.Remark2, d.iRow
-      FROM EM_tblDocDetail d LEFT JOIN EM_tblService s ON s.ServiceID = d.ServiceID
+    SELECT d.ServiceID, IFNULL(s.ServiceName1, '') AS ServiceName1, d.StructureID, IFNULL(t.ChildText1, '') AS StructureText,
+           IFNULL(t.ModelID, '') AS ModelID, d.iStaff, d.Duration, d.Remark1, d.Remark2, d.iRow
+      FROM EM_tblDocDetail d LEFT JOIN EM_tblService s ON s.ServiceID = d.ServiceID LEFT JOIN EM_tblStructure t ON t.ChildID = d.StructureID
      WHERE (IFNULL(IsTemp, 0) = 0 AND d.Kind = Kind AND d.MRowID = MRowID AND d.SessionID = '') OR (IFNULL(IsTemp, 0) = 1 AND d.SessionID = MRowID)
      ORDER BY d.iRow, d.RowID;
 END //
@@ -257,8 +257,8 @@ END //
 CREATE PROCEDURE EM_spDocItem_Load(IN Kind VARCHAR(2), IN MRowID VARCHAR(20), IN IsTemp BOOLEAN)
 BEGIN
     SELECT i.ItemID, IFNULL(c.ItemName1, '') AS ItemName1, i.ColorID, i.SizeID, IFNULL(c.UMID1, '') AS UMID1, i.QtyUM1, i.StructureID,
-           '' AS StructureText, i.Remark1, i.Remark2, i.iRow
-      FROM EM_tblDocItem i LEFT JOIN CL_tblItemList c ON c.ItemID = i.ItemID
+           IFNULL(t.ChildText1, '') AS StructureText, IFNULL(t.ModelID, '') AS ModelID, i.Remark1, i.Remark2, i.iRow
+      FROM EM_tblDocItem i LEFT JOIN CL_tblItemList c ON c.ItemID = i.ItemID LEFT JOIN EM_tblStructure t ON t.ChildID = i.StructureID
      WHERE (IFNULL(IsTemp, 0) = 0 AND i.Kind = Kind AND i.MRowID = MRowID AND i.SessionID = '') OR (IFNULL(IsTemp, 0) = 1 AND i.SessionID = MRowID)
      ORDER BY i.iRow, i.RowID;
 END //
@@ -299,17 +299,17 @@ END //
 -- A job's steps and parts, brought into an order that names the job.
 CREATE PROCEDURE EM_spOrderDetail_EWL(IN WorkID VARCHAR(20))
 BEGIN
-    SELECT d.ServiceID, IFNULL(s.ServiceName1, '') AS ServiceName1, d.StructureID, '' AS StructureText, d.iStaff, d.Duration,
-           d.Remark1, d.Remark2, d.iRow
-      FROM EM_tblWorkDetail d LEFT JOIN EM_tblService s ON s.ServiceID = d.ServiceID
+    SELECT d.ServiceID, IFNULL(s.ServiceName1, '') AS ServiceName1, d.StructureID, IFNULL(t.ChildText1, '') AS StructureText,
+           IFNULL(t.ModelID, '') AS ModelID, d.iStaff, d.Duration, d.Remark1, d.Remark2, d.iRow
+      FROM EM_tblWorkDetail d LEFT JOIN EM_tblService s ON s.ServiceID = d.ServiceID LEFT JOIN EM_tblStructure t ON t.ChildID = d.StructureID
      WHERE d.WorkID = WorkID AND d.SessionID = '' ORDER BY d.iRow;
 END //
 
 CREATE PROCEDURE EM_spOrderItem_EWL(IN WorkID VARCHAR(20))
 BEGIN
     SELECT i.ItemID, IFNULL(c.ItemName1, '') AS ItemName1, i.ColorID, i.SizeID, IFNULL(c.UMID1, '') AS UMID1, i.QtyUM1, i.StructureID,
-           '' AS StructureText, i.Remark AS Remark1, '' AS Remark2, 0 AS iRow
-      FROM EM_tblWorkItem i LEFT JOIN CL_tblItemList c ON c.ItemID = i.ItemID
+           IFNULL(t.ChildText1, '') AS StructureText, IFNULL(t.ModelID, '') AS ModelID, i.Remark AS Remark1, '' AS Remark2, 0 AS iRow
+      FROM EM_tblWorkItem i LEFT JOIN CL_tblItemList c ON c.ItemID = i.ItemID LEFT JOIN EM_tblStructure t ON t.ChildID = i.StructureID
      WHERE i.WorkID = WorkID AND i.SessionID = '' ORDER BY i.RowID;
 END //
 

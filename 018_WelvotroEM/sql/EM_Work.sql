@@ -146,9 +146,9 @@ END //
 -- IsTemp 1 reads the rows saved under the session whose id is passed as WorkID.
 CREATE PROCEDURE EM_spWorkDetail_Load(IN WorkID VARCHAR(20), IN IsTemp BOOLEAN)
 BEGIN
-    SELECT d.ServiceID, IFNULL(s.ServiceName1, '') AS ServiceName1, d.StructureID, '' AS StructureText, d.iStaff, d.Duration,
-           d.Remark1, d.Remark2, d.iRow
-      FROM EM_tblWorkDetail d LEFT JOIN EM_tblService s ON s.ServiceID = d.ServiceID
+    SELECT d.ServiceID, IFNULL(s.ServiceName1, '') AS ServiceName1, d.StructureID, IFNULL(t.ChildText1, '') AS StructureText, d.iStaff,
+           d.Duration, d.Remark1, d.Remark2, d.iRow
+      FROM EM_tblWorkDetail d LEFT JOIN EM_tblService s ON s.ServiceID = d.ServiceID LEFT JOIN EM_tblStructure t ON t.ChildID = d.StructureID
      WHERE (IFNULL(IsTemp, 0) = 0 AND d.WorkID = WorkID AND d.SessionID = '') OR (IFNULL(IsTemp, 0) = 1 AND d.SessionID = WorkID)
      ORDER BY d.iRow;
 END //
@@ -178,8 +178,8 @@ END //
 CREATE PROCEDURE EM_spWorkItem_Load(IN WorkID VARCHAR(20), IN IsTemp BOOLEAN)
 BEGIN
     SELECT i.ItemID, IFNULL(c.ItemName1, '') AS ItemName1, i.ColorID, i.SizeID, IFNULL(c.UMID1, '') AS UMID1, i.QtyUM1, i.StructureID,
-           '' AS StructureText, i.Remark
-      FROM EM_tblWorkItem i LEFT JOIN CL_tblItemList c ON c.ItemID = i.ItemID
+           IFNULL(t.ChildText1, '') AS StructureText, i.Remark
+      FROM EM_tblWorkItem i LEFT JOIN CL_tblItemList c ON c.ItemID = i.ItemID LEFT JOIN EM_tblStructure t ON t.ChildID = i.StructureID
      WHERE (IFNULL(IsTemp, 0) = 0 AND i.WorkID = WorkID AND i.SessionID = '') OR (IFNULL(IsTemp, 0) = 1 AND i.SessionID = WorkID)
      ORDER BY i.RowID;
 END //
