@@ -392,3 +392,226 @@ INSERT INTO FR_tblFastReport (MRowID, ReportID, ReportName1, ReportName2, Report
 </Report>', 1);
 INSERT INTO FR_tblFastReportSQL (MRowID, DataID, SQLQuery, IsPivot) VALUES
 ('FREM4901', 'DT1', 'SELECT * FROM [z@OutputName_EM_rptOrder] ORDER BY OrderDate, OrderID', 1);
+
+-- The catalogs' prints (ListPrint, ReportID the menu code): each list from its table; a job (EWL) with its steps and a model's
+-- structure (EMLS, from the model's screen) with each part's spare items, for the one on screen (EntryID).
+INSERT INTO FR_tblFastReport (MRowID, ReportID, ReportName1, ReportName2, ReportTitle1, ReportTitle2, FolderName, FileName, FileSource, iRow) VALUES
+('FREMC01', 'EMC', N'Phân loại máy', 'Machine categories', N'PHÂN LOẠI MÁY', 'MACHINE CATEGORIES', 'EM', 'EM_rptCategory.frx', N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="EM_rptCategory">
+  <Dictionary>
+    <TableDataSource Name="DT1" ReferenceName="Data.DT1" DataType="System.Int32" Enabled="true"/>
+  </Dictionary>
+  <ReportPage Name="Page1">
+    <ReportTitleBand Name="ReportTitle1" Width="718.2" Height="28.35">
+      <TextObject Name="txtTitle" Width="718.2" Height="28.35" Text="PHÂN LOẠI MÁY" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/>
+    </ReportTitleBand>
+    <ColumnHeaderBand Name="ColumnHeader1" Top="32.35" Width="718.2" Height="18.9">
+      <TextObject Name="txtHead1" Left="0.0" Width="239.4" Height="18.9" Text="Mã" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead2" Left="239.4" Width="239.4" Height="18.9" Text="Phân loại máy" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead3" Left="478.8" Width="239.4" Height="18.9" Text="Tên tiếng Anh" Font="Tahoma, 8pt, style=Bold"/>
+    </ColumnHeaderBand>
+    <DataBand Name="Data1" Top="55.25" Width="718.2" Height="18.9" DataSource="DT1">
+      <TextObject Name="txtData1" Left="0.0" Width="239.4" Height="18.9" Text="[DT1.MacCateID]"/>
+      <TextObject Name="txtData2" Left="239.4" Width="239.4" Height="18.9" Text="[DT1.MacCateName1]"/>
+      <TextObject Name="txtData3" Left="478.8" Width="239.4" Height="18.9" Text="[DT1.MacCateName2]"/>
+    </DataBand>
+  </ReportPage>
+</Report>', 1);
+INSERT INTO FR_tblFastReportSQL (MRowID, DataID, SQLQuery, IsPivot) VALUES
+('FREMC01', 'DT1', 'SELECT t.MacCateID, t.MacCateName1, t.MacCateName2 FROM EM_tblCategory t ORDER BY t.MacCateID', 1);
+INSERT INTO FR_tblFastReport (MRowID, ReportID, ReportName1, ReportName2, ReportTitle1, ReportTitle2, FolderName, FileName, FileSource, iRow) VALUES
+('FREML01', 'EML', N'Danh mục Kiểu/mẫu máy', 'Machine models', N'DANH MỤC KIỂU/MẪU MÁY', 'MACHINE MODELS', 'EM', 'EM_rptModel.frx', N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="EM_rptModel">
+  <Dictionary>
+    <TableDataSource Name="DT1" ReferenceName="Data.DT1" DataType="System.Int32" Enabled="true"/>
+  </Dictionary>
+  <ReportPage Name="Page1">
+    <ReportTitleBand Name="ReportTitle1" Width="718.2" Height="28.35">
+      <TextObject Name="txtTitle" Width="718.2" Height="28.35" Text="DANH MỤC KIỂU/MẪU MÁY" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/>
+    </ReportTitleBand>
+    <ColumnHeaderBand Name="ColumnHeader1" Top="32.35" Width="718.2" Height="18.9">
+      <TextObject Name="txtHead1" Left="0.0" Width="119.7" Height="18.9" Text="Mã" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead2" Left="119.7" Width="119.7" Height="18.9" Text="Kiểu/mẫu máy" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead3" Left="239.4" Width="119.7" Height="18.9" Text="Phân loại" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead4" Left="359.1" Width="119.7" Height="18.9" Text="Tên phân loại" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead5" Left="478.8" Width="119.7" Height="18.9" Text="Người/ca" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead6" Left="598.5" Width="119.7" Height="18.9" Text="Giờ/ca" Font="Tahoma, 8pt, style=Bold"/>
+    </ColumnHeaderBand>
+    <DataBand Name="Data1" Top="55.25" Width="718.2" Height="18.9" DataSource="DT1">
+      <TextObject Name="txtData1" Left="0.0" Width="119.7" Height="18.9" Text="[DT1.ModelID]"/>
+      <TextObject Name="txtData2" Left="119.7" Width="119.7" Height="18.9" Text="[DT1.ModelName1]"/>
+      <TextObject Name="txtData3" Left="239.4" Width="119.7" Height="18.9" Text="[DT1.MacCateID]"/>
+      <TextObject Name="txtData4" Left="359.1" Width="119.7" Height="18.9" Text="[DT1.MacCateName1]"/>
+      <TextObject Name="txtData5" Left="478.8" Width="119.7" Height="18.9" Text="[DT1.ShiftEmp]"/>
+      <TextObject Name="txtData6" Left="598.5" Width="119.7" Height="18.9" Text="[DT1.ShiftHour]"/>
+    </DataBand>
+  </ReportPage>
+</Report>', 1);
+INSERT INTO FR_tblFastReportSQL (MRowID, DataID, SQLQuery, IsPivot) VALUES
+('FREML01', 'DT1', 'SELECT m.ModelID, m.ModelName1, m.MacCateID, IFNULL(c.MacCateName1, '''') AS MacCateName1, m.ShiftEmp, m.ShiftHour FROM EM_tblModel m LEFT JOIN EM_tblCategory c ON c.MacCateID = m.MacCateID ORDER BY m.ModelID', 1);
+INSERT INTO FR_tblFastReport (MRowID, ReportID, ReportName1, ReportName2, ReportTitle1, ReportTitle2, FolderName, FileName, FileSource, iRow) VALUES
+('FREMG01', 'EMG', N'Dây chuyền sản xuất', 'Production lines', N'DÂY CHUYỀN SẢN XUẤT', 'PRODUCTION LINES', 'EM', 'EM_rptProdLine.frx', N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="EM_rptProdLine">
+  <Dictionary>
+    <TableDataSource Name="DT1" ReferenceName="Data.DT1" DataType="System.Int32" Enabled="true"/>
+  </Dictionary>
+  <ReportPage Name="Page1">
+    <ReportTitleBand Name="ReportTitle1" Width="718.2" Height="28.35">
+      <TextObject Name="txtTitle" Width="718.2" Height="28.35" Text="DÂY CHUYỀN SẢN XUẤT" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/>
+    </ReportTitleBand>
+    <ColumnHeaderBand Name="ColumnHeader1" Top="32.35" Width="718.2" Height="18.9">
+      <TextObject Name="txtHead1" Left="0.0" Width="239.4" Height="18.9" Text="Mã" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead2" Left="239.4" Width="239.4" Height="18.9" Text="Dây chuyền" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead3" Left="478.8" Width="239.4" Height="18.9" Text="Tên tiếng Anh" Font="Tahoma, 8pt, style=Bold"/>
+    </ColumnHeaderBand>
+    <DataBand Name="Data1" Top="55.25" Width="718.2" Height="18.9" DataSource="DT1">
+      <TextObject Name="txtData1" Left="0.0" Width="239.4" Height="18.9" Text="[DT1.ProdLineID]"/>
+      <TextObject Name="txtData2" Left="239.4" Width="239.4" Height="18.9" Text="[DT1.ProdLineName1]"/>
+      <TextObject Name="txtData3" Left="478.8" Width="239.4" Height="18.9" Text="[DT1.ProdLineName2]"/>
+    </DataBand>
+  </ReportPage>
+</Report>', 1);
+INSERT INTO FR_tblFastReportSQL (MRowID, DataID, SQLQuery, IsPivot) VALUES
+('FREMG01', 'DT1', 'SELECT t.ProdLineID, t.ProdLineName1, t.ProdLineName2 FROM EM_tblProdLine t ORDER BY t.ProdLineID', 1);
+INSERT INTO FR_tblFastReport (MRowID, ReportID, ReportName1, ReportName2, ReportTitle1, ReportTitle2, FolderName, FileName, FileSource, iRow) VALUES
+('FREEL01', 'EEL', N'Danh mục máy', 'Machines', N'DANH MỤC MÁY', 'MACHINES', 'EM', 'EM_rptMachine.frx', N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="EM_rptMachine">
+  <Dictionary>
+    <TableDataSource Name="DT1" ReferenceName="Data.DT1" DataType="System.Int32" Enabled="true"/>
+  </Dictionary>
+  <ReportPage Name="Page1">
+    <ReportTitleBand Name="ReportTitle1" Width="718.2" Height="28.35">
+      <TextObject Name="txtTitle" Width="718.2" Height="28.35" Text="DANH MỤC MÁY" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/>
+    </ReportTitleBand>
+    <ColumnHeaderBand Name="ColumnHeader1" Top="32.35" Width="718.2" Height="18.9">
+      <TextObject Name="txtHead1" Left="0.0" Width="102.6" Height="18.9" Text="Mã máy" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead2" Left="102.6" Width="102.6" Height="18.9" Text="Tên máy" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead3" Left="205.2" Width="102.6" Height="18.9" Text="Model" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead4" Left="307.8" Width="102.6" Height="18.9" Text="Tên model" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead5" Left="410.4" Width="102.6" Height="18.9" Text="Dây chuyền" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead6" Left="513.0" Width="102.6" Height="18.9" Text="Bộ phận" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead7" Left="615.6" Width="102.6" Height="18.9" Text="Số seri" Font="Tahoma, 8pt, style=Bold"/>
+    </ColumnHeaderBand>
+    <DataBand Name="Data1" Top="55.25" Width="718.2" Height="18.9" DataSource="DT1">
+      <TextObject Name="txtData1" Left="0.0" Width="102.6" Height="18.9" Text="[DT1.MachineID]"/>
+      <TextObject Name="txtData2" Left="102.6" Width="102.6" Height="18.9" Text="[DT1.MachineName1]"/>
+      <TextObject Name="txtData3" Left="205.2" Width="102.6" Height="18.9" Text="[DT1.ModelID]"/>
+      <TextObject Name="txtData4" Left="307.8" Width="102.6" Height="18.9" Text="[DT1.ModelName1]"/>
+      <TextObject Name="txtData5" Left="410.4" Width="102.6" Height="18.9" Text="[DT1.ProdLineID]"/>
+      <TextObject Name="txtData6" Left="513.0" Width="102.6" Height="18.9" Text="[DT1.DepartID]"/>
+      <TextObject Name="txtData7" Left="615.6" Width="102.6" Height="18.9" Text="[DT1.SeriNo]"/>
+    </DataBand>
+  </ReportPage>
+</Report>', 1);
+INSERT INTO FR_tblFastReportSQL (MRowID, DataID, SQLQuery, IsPivot) VALUES
+('FREEL01', 'DT1', 'SELECT t.MachineID, t.MachineName1, t.ModelID, IFNULL(m.ModelName1, '''') AS ModelName1, t.ProdLineID, t.DepartID, t.SeriNo FROM EM_tblMachine t LEFT JOIN EM_tblModel m ON m.ModelID = t.ModelID ORDER BY t.MachineID', 1);
+INSERT INTO FR_tblFastReport (MRowID, ReportID, ReportName1, ReportName2, ReportTitle1, ReportTitle2, FolderName, FileName, FileSource, iRow) VALUES
+('FREJL01', 'EJL', N'Công việc bảo trì', 'Maintenance services', N'CÔNG VIỆC BẢO TRÌ', 'MAINTENANCE SERVICES', 'EM', 'EM_rptService.frx', N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="EM_rptService">
+  <Dictionary>
+    <TableDataSource Name="DT1" ReferenceName="Data.DT1" DataType="System.Int32" Enabled="true"/>
+  </Dictionary>
+  <ReportPage Name="Page1">
+    <ReportTitleBand Name="ReportTitle1" Width="718.2" Height="28.35">
+      <TextObject Name="txtTitle" Width="718.2" Height="28.35" Text="CÔNG VIỆC BẢO TRÌ" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/>
+    </ReportTitleBand>
+    <ColumnHeaderBand Name="ColumnHeader1" Top="32.35" Width="718.2" Height="18.9">
+      <TextObject Name="txtHead1" Left="0.0" Width="239.4" Height="18.9" Text="Mã" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead2" Left="239.4" Width="239.4" Height="18.9" Text="Công việc" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead3" Left="478.8" Width="239.4" Height="18.9" Text="Tên tiếng Anh" Font="Tahoma, 8pt, style=Bold"/>
+    </ColumnHeaderBand>
+    <DataBand Name="Data1" Top="55.25" Width="718.2" Height="18.9" DataSource="DT1">
+      <TextObject Name="txtData1" Left="0.0" Width="239.4" Height="18.9" Text="[DT1.ServiceID]"/>
+      <TextObject Name="txtData2" Left="239.4" Width="239.4" Height="18.9" Text="[DT1.ServiceName1]"/>
+      <TextObject Name="txtData3" Left="478.8" Width="239.4" Height="18.9" Text="[DT1.ServiceName2]"/>
+    </DataBand>
+  </ReportPage>
+</Report>', 1);
+INSERT INTO FR_tblFastReportSQL (MRowID, DataID, SQLQuery, IsPivot) VALUES
+('FREJL01', 'DT1', 'SELECT t.ServiceID, t.ServiceName1, t.ServiceName2 FROM EM_tblService t ORDER BY t.ServiceID', 1);
+INSERT INTO FR_tblFastReport (MRowID, ReportID, ReportName1, ReportName2, ReportTitle1, ReportTitle2, FolderName, FileName, FileSource, iRow) VALUES
+('FRESL01', 'ESL', N'Vị trí bảo trì', 'Maintenance locations', N'VỊ TRÍ BẢO TRÌ', 'MAINTENANCE LOCATIONS', 'EM', 'EM_rptSpot.frx', N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="EM_rptSpot">
+  <Dictionary>
+    <TableDataSource Name="DT1" ReferenceName="Data.DT1" DataType="System.Int32" Enabled="true"/>
+  </Dictionary>
+  <ReportPage Name="Page1">
+    <ReportTitleBand Name="ReportTitle1" Width="718.2" Height="28.35">
+      <TextObject Name="txtTitle" Width="718.2" Height="28.35" Text="VỊ TRÍ BẢO TRÌ" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/>
+    </ReportTitleBand>
+    <ColumnHeaderBand Name="ColumnHeader1" Top="32.35" Width="718.2" Height="18.9">
+      <TextObject Name="txtHead1" Left="0.0" Width="239.4" Height="18.9" Text="Mã" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead2" Left="239.4" Width="239.4" Height="18.9" Text="Vị trí" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead3" Left="478.8" Width="239.4" Height="18.9" Text="Tên tiếng Anh" Font="Tahoma, 8pt, style=Bold"/>
+    </ColumnHeaderBand>
+    <DataBand Name="Data1" Top="55.25" Width="718.2" Height="18.9" DataSource="DT1">
+      <TextObject Name="txtData1" Left="0.0" Width="239.4" Height="18.9" Text="[DT1.SpotID]"/>
+      <TextObject Name="txtData2" Left="239.4" Width="239.4" Height="18.9" Text="[DT1.SpotName1]"/>
+      <TextObject Name="txtData3" Left="478.8" Width="239.4" Height="18.9" Text="[DT1.SpotName2]"/>
+    </DataBand>
+  </ReportPage>
+</Report>', 1);
+INSERT INTO FR_tblFastReportSQL (MRowID, DataID, SQLQuery, IsPivot) VALUES
+('FRESL01', 'DT1', 'SELECT t.SpotID, t.SpotName1, t.SpotName2 FROM EM_tblSpot t ORDER BY t.SpotID', 1);
+INSERT INTO FR_tblFastReport (MRowID, ReportID, ReportName1, ReportName2, ReportTitle1, ReportTitle2, FolderName, FileName, FileSource, iRow) VALUES
+('FREWL01', 'EWL', N'Hạng mục công việc', 'Maintenance jobs', N'HẠNG MỤC CÔNG VIỆC', 'MAINTENANCE JOBS', 'EM', 'EM_rptWork.frx', N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="EM_rptWork">
+  <Dictionary>
+    <TableDataSource Name="DT1" ReferenceName="Data.DT1" DataType="System.Int32" Enabled="true"/>
+  </Dictionary>
+  <ReportPage Name="Page1">
+    <ReportTitleBand Name="ReportTitle1" Width="718.2" Height="47.25">
+      <TextObject Name="txtTitle" Width="718.2" Height="28.35" Text="HẠNG MỤC CÔNG VIỆC" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/>
+      <TextObject Name="txtHeader" Top="28.35" Width="718.2" Height="18.9" Text="Hạng mục: [DT1.WorkID] - [DT1.WorkName1]   Model: [DT1.ModelID]   Chu kỳ (ngày): [DT1.CycleDay]"/>
+    </ReportTitleBand>
+    <ColumnHeaderBand Name="ColumnHeader1" Top="51.25" Width="718.2" Height="18.9">
+      <TextObject Name="txtHead1" Left="0.0" Width="119.7" Height="18.9" Text="Mã công việc" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead2" Left="119.7" Width="119.7" Height="18.9" Text="Tên công việc" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead3" Left="239.4" Width="119.7" Height="18.9" Text="Bộ phận máy" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead4" Left="359.1" Width="119.7" Height="18.9" Text="Số người" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead5" Left="478.8" Width="119.7" Height="18.9" Text="Thời gian (giờ)" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead6" Left="598.5" Width="119.7" Height="18.9" Text="Ghi chú" Font="Tahoma, 8pt, style=Bold"/>
+    </ColumnHeaderBand>
+    <DataBand Name="Data1" Top="74.15" Width="718.2" Height="18.9" DataSource="DT1">
+      <TextObject Name="txtData1" Left="0.0" Width="119.7" Height="18.9" Text="[DT1.ServiceID]"/>
+      <TextObject Name="txtData2" Left="119.7" Width="119.7" Height="18.9" Text="[DT1.ServiceName1]"/>
+      <TextObject Name="txtData3" Left="239.4" Width="119.7" Height="18.9" Text="[DT1.StructureText]"/>
+      <TextObject Name="txtData4" Left="359.1" Width="119.7" Height="18.9" Text="[DT1.iStaff]"/>
+      <TextObject Name="txtData5" Left="478.8" Width="119.7" Height="18.9" Text="[DT1.Duration]"/>
+      <TextObject Name="txtData6" Left="598.5" Width="119.7" Height="18.9" Text="[DT1.Remark1]"/>
+    </DataBand>
+  </ReportPage>
+</Report>', 1);
+INSERT INTO FR_tblFastReportSQL (MRowID, DataID, SQLQuery, IsPivot) VALUES
+('FREWL01', 'DT1', 'SELECT w.WorkID, w.WorkName1, w.ModelID, w.CycleDay, IFNULL(d.ServiceID, '''') AS ServiceID, IFNULL(s.ServiceName1, '''') AS ServiceName1, IFNULL(t.ChildText1, '''') AS StructureText, d.iStaff, d.Duration, IFNULL(d.Remark1, '''') AS Remark1 FROM EM_tblWork w LEFT JOIN EM_tblWorkDetail d ON d.WorkID = w.WorkID AND d.SessionID = '''' LEFT JOIN EM_tblService s ON s.ServiceID = d.ServiceID LEFT JOIN EM_tblStructure t ON t.ChildID = d.StructureID WHERE w.WorkID = @EntryID ORDER BY d.iRow, d.RowID', 1);
+INSERT INTO FR_tblFastReport (MRowID, ReportID, ReportName1, ReportName2, ReportTitle1, ReportTitle2, FolderName, FileName, FileSource, iRow) VALUES
+('FREMLS01', 'EMLS', N'Cấu trúc máy', 'Machine structure', N'CẤU TRÚC MÁY', 'MACHINE STRUCTURE', 'EM', 'EM_rptStructure.frx', N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="EM_rptStructure">
+  <Dictionary>
+    <TableDataSource Name="DT1" ReferenceName="Data.DT1" DataType="System.Int32" Enabled="true"/>
+  </Dictionary>
+  <ReportPage Name="Page1">
+    <ReportTitleBand Name="ReportTitle1" Width="718.2" Height="47.25">
+      <TextObject Name="txtTitle" Width="718.2" Height="28.35" Text="CẤU TRÚC MÁY" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/>
+      <TextObject Name="txtHeader" Top="28.35" Width="718.2" Height="18.9" Text="Model: [DT1.ModelID] - [DT1.ModelName1]"/>
+    </ReportTitleBand>
+    <ColumnHeaderBand Name="ColumnHeader1" Top="51.25" Width="718.2" Height="18.9">
+      <TextObject Name="txtHead1" Left="0.0" Width="119.7" Height="18.9" Text="Bộ phận máy" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead2" Left="119.7" Width="119.7" Height="18.9" Text="Mã vật tư" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead3" Left="239.4" Width="119.7" Height="18.9" Text="Tên vật tư" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead4" Left="359.1" Width="119.7" Height="18.9" Text="Part No" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead5" Left="478.8" Width="119.7" Height="18.9" Text="Số lượng" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead6" Left="598.5" Width="119.7" Height="18.9" Text="Tuổi thọ (ngày)" Font="Tahoma, 8pt, style=Bold"/>
+    </ColumnHeaderBand>
+    <DataBand Name="Data1" Top="74.15" Width="718.2" Height="18.9" DataSource="DT1">
+      <TextObject Name="txtData1" Left="0.0" Width="119.7" Height="18.9" Text="[DT1.ChildText1]"/>
+      <TextObject Name="txtData2" Left="119.7" Width="119.7" Height="18.9" Text="[DT1.ItemID]"/>
+      <TextObject Name="txtData3" Left="239.4" Width="119.7" Height="18.9" Text="[DT1.ItemName1]"/>
+      <TextObject Name="txtData4" Left="359.1" Width="119.7" Height="18.9" Text="[DT1.PartNo]"/>
+      <TextObject Name="txtData5" Left="478.8" Width="119.7" Height="18.9" Text="[DT1.QtyUM1]"/>
+      <TextObject Name="txtData6" Left="598.5" Width="119.7" Height="18.9" Text="[DT1.LifeDay]"/>
+    </DataBand>
+  </ReportPage>
+</Report>', 1);
+INSERT INTO FR_tblFastReportSQL (MRowID, DataID, SQLQuery, IsPivot) VALUES
+('FREMLS01', 'DT1', 'SELECT t.ModelID, IFNULL(m.ModelName1, '''') AS ModelName1, t.ChildID, t.ChildText1, IFNULL(d.ItemID, '''') AS ItemID, IFNULL(c.ItemName1, '''') AS ItemName1, IFNULL(d.PartNo, '''') AS PartNo, d.QtyUM1, d.LifeDay FROM EM_tblStructure t LEFT JOIN EM_tblModel m ON m.ModelID = t.ModelID LEFT JOIN EM_tblStructureDetail d ON d.ChildID = t.ChildID AND d.SessionID = '''' LEFT JOIN CL_tblItemList c ON c.ItemID = d.ItemID WHERE t.ModelID = @EntryID ORDER BY t.ParentID, t.iRow, t.ChildID, d.RowID', 1);
