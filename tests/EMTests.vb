@@ -317,6 +317,36 @@ Public Class EMTests
     End Sub
 
     <Fact>
+    Public Sub Order_RenumberedFromItsScreenTakesTheNextNumber()
+        Dim code As New Welvotro.AP.AD_clsTransCode With {.TransID = "EO", .EntryDate = Today, .DataID = 1, .BranchID = JS_BranchID}
+        code.GetFixedID()
+        Exec("DELETE FROM EM_tblOrder WHERE MRowID IN ('T9EN', 'T9EN0') OR OrderID LIKE '" & code.FixedID & "904%'")
+        Exec("INSERT INTO EM_tblOrder (MRowID, OrderID, OrderDate, BranchID, TransID) VALUES ('T9EN0', '" & code.FixedID & "9040', CURDATE(), '" & JS_BranchID & "', 'EO'), " &
+             "('T9EN', '" & code.FixedID & "9041', CURDATE(), '" & JS_BranchID & "', 'EO')")
+        Dim screen = Session.Open("EO")
+        Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabList").SelectedTabPage = Session.Find(Of DevExpress.XtraTab.XtraTabPage)(screen, "pageDoc")
+        Dim order = ListOf(Of EM_clsOrder)(screen)
+        For Each id In {"T9EN0", "T9EN"}
+            order.ListBind.Position = order.ListData.Rows.IndexOf(order.ListData.Rows.Cast(Of DataRow).Single(Function(r) CStr(r("MRowID")) = id))
+        Next
+        Application.DoEvents()
+        ' The number dialog offers the kind's next number and gives it to the order.
+        Dim renumber As New Timer With {.Interval = 200}
+        AddHandler renumber.Tick, Sub()
+                                      Dim f = Application.OpenForms.OfType(Of Welvotro.AP.AP_frmReID).FirstOrDefault(Function(x) x.Visible)
+                                      If f Is Nothing Then Return
+                                      renumber.Stop()
+                                      Session.Press(f, "btnID")
+                                      Session.Press(f, "btnSave")
+                                      If f.Visible Then f.DialogResult = DialogResult.Cancel
+                                  End Sub
+        renumber.Start()
+        Session.Press(screen, "btnAutoID")
+        renumber.Dispose()
+        Assert.Equal(code.FixedID & "9042", Value("SELECT OrderID FROM EM_tblOrder WHERE MRowID = 'T9EN'"))
+    End Sub
+
+    <Fact>
     Public Sub Result_SavedOnItsScreenForAnOrdersMachineReopens()
         Exec("DELETE FROM EM_tblResult WHERE MachineID = 'T9E3'")
         Exec("INSERT IGNORE INTO EM_tblCategory (MacCateID, MacCateName1, IsMaint) VALUES ('T9EC', 'Máy bảo trì thử', 1)")
@@ -340,5 +370,42 @@ Public Class EMTests
         Assert.Equal(1, CInt(Value("SELECT iResult FROM EM_tblResult WHERE MachineID = 'T9E3' AND EOMRowID = 'T9EO3'")))
         Dim again = ListOf(Of EM_clsResult)(Session.Open("ER"))
         Assert.Contains(again.ListData.Rows.Cast(Of DataRow), Function(r) CStr(r("MachineID")) = "T9E3")
+    End Sub
+
+    ' The catalogs' prints list their rows; a job's (EWL) and a model's structure (EMLS, from the model's screen) print the one on screen.
+    <Theory>
+    <InlineData("EMC", "", "T9PC Máy dệt in")>
+    <InlineData("EML", "", "T9PM Model in T9PC Máy dệt in")>
+    <InlineData("EMG", "INSERT INTO EM_tblProdLine (ProdLineID, ProdLineName1) VALUES ('T9PG', 'Chuyền in')", "T9PG Chuyền in")>
+    <InlineData("EEL", "INSERT INTO EM_tblMachine (MachineID, MachineName1, ModelID, SeriNo) VALUES ('T9PE', 'Máy in', 'T9PM', 'SN-9')", "T9PE Máy in T9PM Model in")>
+    <InlineData("EJL", "", "T9PJ Thay dầu in")>
+    <InlineData("ESL", "INSERT INTO EM_tblSpot (SpotID, SpotName1) VALUES ('T9PS', 'Xưởng in')", "T9PS Xưởng in")>
+    <InlineData("EWL", "INSERT INTO EM_tblWork (WorkID, WorkName1, ModelID) VALUES ('T9PW', 'Bảo dưỡng in', 'T9PM'); " &
+                "INSERT INTO EM_tblWorkDetail (WorkID, ServiceID, StructureID, iStaff, Duration, iRow) VALUES ('T9PW', 'T9PJ', 'T9PN', 2, 1.5, 1)", "T9PJ Thay dầu in Trục in 2 1.5")>
+    <InlineData("EMLS", "INSERT INTO EM_tblStructureDetail (ChildID, ItemID, PartNo, QtyUM1) VALUES ('T9PN', 'T9PI', 'P-9', 4)", "Trục in T9PI")>
+    Public Sub CatalogPrint_PreviewsTheRowsEntered(code As String, sql As String, shown As String)
+        For Each t In {"EM_tblStructureDetail WHERE ChildID", "EM_tblStructure WHERE ChildID", "EM_tblWorkDetail WHERE WorkID", "EM_tblWork WHERE WorkID",
+                       "EM_tblMachine WHERE MachineID", "EM_tblModel WHERE ModelID", "EM_tblCategory WHERE MacCateID", "EM_tblProdLine WHERE ProdLineID",
+                       "EM_tblService WHERE ServiceID", "EM_tblSpot WHERE SpotID"}
+            Exec("DELETE FROM " & t & " LIKE 'T9P%'")
+        Next
+        Exec("INSERT INTO EM_tblCategory (MacCateID, MacCateName1) VALUES ('T9PC', 'Máy dệt in')")
+        Exec("INSERT INTO EM_tblModel (ModelID, ModelName1, MacCateID) VALUES ('T9PM', 'Model in', 'T9PC')")
+        Exec("INSERT INTO EM_tblService (ServiceID, ServiceName1) VALUES ('T9PJ', 'Thay dầu in')")
+        Exec("INSERT INTO EM_tblStructure (ChildID, ParentID, ModelID, ChildText1) VALUES ('T9PN', 'T9PN', 'T9PM', 'Trục in')")
+        If sql <> "" Then Exec(sql)
+        Dim screen = Session.Open(If(code = "EMLS", "EML", code))
+        If code = "EWL" OrElse code = "EMLS" Then
+            Dim list = ListOf(Of Object)(screen)
+            Dim rows As DataTable = list.ListData
+            list.ListBind.Position = rows.Rows.IndexOf(rows.Rows.Cast(Of DataRow).Single(Function(r) CStr(r(0)) = If(code = "EWL", "T9PW", "T9PM")))
+        End If
+        If code = "EMLS" Then
+            Session.Press(screen, "btnTree")
+            screen = screen.MdiParent.MdiChildren.OfType(Of EM_frmStructure).Single()
+        End If
+        Session.Press(screen, "btnPrint")
+        Dim lines = Session.Printed(screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Last())
+        Assert.Contains(lines, Function(l) String.Join(" ", l.Split({" "c}, StringSplitOptions.RemoveEmptyEntries)).Contains(shown))
     End Sub
 End Class

@@ -3,3 +3,6 @@ INSERT INTO CL_tblIDMap (CLID, TblName, KeyName, NameCol) VALUES
 ('EMC', 'EM_tblCategory', 'MacCateID', 'MacCateName1'), ('EML', 'EM_tblModel', 'ModelID', 'ModelName1'),
 ('EEL', 'EM_tblMachine', 'MachineID', 'MachineName1'), ('EMG', 'EM_tblProdLine', 'ProdLineID', 'ProdLineName1'),
 ('ESL', 'EM_tblSpot', 'SpotID', 'SpotName1');
+-- EM's documents in AP_tblEntryMap: their numbering (AD_clsTransCode with no table), re-numbering (AP_frmReID) and status panel.
+INSERT INTO AP_tblEntryMap (TransID, TblName, IDName, DateName) VALUES
+('EM', 'EM_tblMaster', 'MasterID', 'CreatedDate'), ('EO', 'EM_tblOrder', 'OrderID', 'OrderDate'), ('ER', 'EM_tblResult', 'ResultID', 'ResultDate');
