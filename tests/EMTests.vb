@@ -255,6 +255,98 @@ Public Class EMTests
     End Sub
 
     <Fact>
+    Public Sub Order_StepsFromTheWorkAndPickedKeepTheirPositionOnReopen()
+        Exec("DELETE FROM EM_tblDocDetail WHERE Kind = 'EO' AND MRowID IN (SELECT MRowID FROM EM_tblOrder WHERE StaffID = 'T9ES5')")
+        Exec("DELETE FROM EM_tblOrder WHERE StaffID = 'T9ES5'")
+        Exec("DELETE FROM EM_tblWorkDetail WHERE WorkID = 'T9W5'")
+        Exec("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, IsDepartment, IsEmployee) VALUES ('T9ED5', 'Tổ bảo trì 5', 1, 0), ('T9ES5', 'Thợ 5', 0, 1)")
+        Exec("INSERT IGNORE INTO EM_tblCategory (MacCateID, MacCateName1, IsMaint) VALUES ('T9EC', 'Máy bảo trì thử', 1)")
+        Exec("INSERT IGNORE INTO EM_tblModel (ModelID, ModelName1, MacCateID) VALUES ('T9EM5', 'Model 5', 'T9EC')")
+        Exec("INSERT IGNORE INTO EM_tblMachine (MachineID, MachineName1, ModelID) VALUES ('T9E5', 'Máy E5', 'T9EM5')")
+        Exec("INSERT IGNORE INTO EM_tblStructure (ChildID, ModelID, ChildText1, iRow) VALUES ('T9N51', 'T9EM5', 'Trục chính', 1), ('T9N52', 'T9EM5', 'Ổ bi', 2)")
+        Exec("INSERT IGNORE INTO EM_tblService (ServiceID, ServiceName1) VALUES ('GSV1', 'Vệ sinh'), ('GSV2', 'Thay dầu')")
+        Exec("INSERT IGNORE INTO EM_tblWork (WorkID, WorkName1, ModelID) VALUES ('T9W5', 'Bảo dưỡng 5', 'T9EM5')")
+        Exec("INSERT INTO EM_tblWorkDetail (WorkID, ServiceID, StructureID, iStaff, iRow) VALUES ('T9W5', 'GSV1', 'T9N52', 1, 1)")
+        JS_dtObject = Nothing
+        Dim screen = Session.Open("EO")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "slkObjectID", "T9ED5")
+        Session.Enter(screen, "slkModelID", "T9EM5")
+        Session.Enter(screen, "txtWorkID", "T9W5")
+        Session.Enter(screen, "slkStaffID", "T9ES5")
+        Session.Enter(screen, "txtMemo1", "Lệnh hai bước")
+        Session.Find(Of DevExpress.Utils.FlyoutPanel)(screen, "flpTools").ShowPopup()
+        Session.Press(screen, "btnWork")
+        ' The second step is typed, its position picked from the model's structure (its first node).
+        Dim steps = Session.Find(Of JS_GridView)(screen, "dgvDetail")
+        Dim order = ListOf(Of EM_clsOrder)(screen)
+        order.DetailNew()
+        steps.SetRowCellValue(1, "ServiceID", "GSV2")
+        steps.FocusedRowHandle = 1
+        steps.FocusedColumn = steps.Columns("StructureText")
+        steps.ShowEditor()
+        Application.DoEvents()
+        Dim box = Session.Find(Of Control)(screen, "dgcDetail").Controls(0).Controls.OfType(Of DevExpress.XtraEditors.ButtonEdit).Single(Function(b) b.Visible)
+        Dim pick As New Timer With {.Interval = 200}
+        AddHandler pick.Tick, Sub()
+                                  Dim f = Application.OpenForms.OfType(Of EM_frmStructure).FirstOrDefault(Function(x) x.Visible)
+                                  If f Is Nothing Then Return
+                                  pick.Stop()
+                                  ' The picker loads the model's tree when it is activated, as the window system does on showing it.
+                                  GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f, {EventArgs.Empty})
+                                  Session.Press(f, "btnSelect")
+                              End Sub
+        pick.Start()
+        box.PerformClick(box.Properties.Buttons(1))
+        pick.Dispose()
+        steps.CloseEditor()
+        order.MacNew()
+        Dim macs = Session.Find(Of JS_GridView)(screen, "dgvMac")
+        macs.SetRowCellValue(0, "MachineID", "T9E5")
+        macs.SetRowCellValue(0, "WorkDate", Session.Find(Of JS_DateEdit)(screen, "cldOrderDate").DateTime)
+        Using Session.Answer(DialogResult.OK)
+            Session.Press(screen, "btnSave")
+        End Using
+        Assert.Equal("GSV1|T9N52 GSV2|T9N51", Value("SELECT GROUP_CONCAT(d.ServiceID, '|', d.StructureID ORDER BY d.iRow SEPARATOR ' ') FROM EM_tblDocDetail d " &
+                                                    "JOIN EM_tblOrder o ON o.MRowID = d.MRowID WHERE d.Kind = 'EO' AND o.StaffID = 'T9ES5'"))
+
+        Dim again = ListOf(Of EM_clsOrder)(Session.Open("EO"))
+        again.ListBind.Position = again.ListData.Rows.IndexOf(again.ListData.Rows.Cast(Of DataRow).Single(Function(r) CStr(r("StaffID")) = "T9ES5"))
+        again.DetailLoad()
+        Assert.Equal({"GSV1|Ổ bi|T9EM5", "GSV2|Trục chính|T9EM5"}, again.DetailData.Rows.Cast(Of DataRow).Select(Function(r) r("ServiceID") & "|" & r("StructureText") & "|" & r("ModelID")).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub Order_RenumberedFromItsScreenTakesTheNextNumber()
+        Dim code As New Welvotro.AP.AD_clsTransCode With {.TransID = "EO", .EntryDate = Today, .DataID = 1, .BranchID = JS_BranchID}
+        code.GetFixedID()
+        Exec("DELETE FROM EM_tblOrder WHERE MRowID IN ('T9EN', 'T9EN0') OR OrderID LIKE '" & code.FixedID & "904%'")
+        Exec("INSERT INTO EM_tblOrder (MRowID, OrderID, OrderDate, BranchID, TransID) VALUES ('T9EN0', '" & code.FixedID & "9040', CURDATE(), '" & JS_BranchID & "', 'EO'), " &
+             "('T9EN', '" & code.FixedID & "9041', CURDATE(), '" & JS_BranchID & "', 'EO')")
+        Dim screen = Session.Open("EO")
+        Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabList").SelectedTabPage = Session.Find(Of DevExpress.XtraTab.XtraTabPage)(screen, "pageDoc")
+        Dim order = ListOf(Of EM_clsOrder)(screen)
+        For Each id In {"T9EN0", "T9EN"}
+            order.ListBind.Position = order.ListData.Rows.IndexOf(order.ListData.Rows.Cast(Of DataRow).Single(Function(r) CStr(r("MRowID")) = id))
+        Next
+        Application.DoEvents()
+        ' The number dialog offers the kind's next number and gives it to the order.
+        Dim renumber As New Timer With {.Interval = 200}
+        AddHandler renumber.Tick, Sub()
+                                      Dim f = Application.OpenForms.OfType(Of Welvotro.AP.AP_frmReID).FirstOrDefault(Function(x) x.Visible)
+                                      If f Is Nothing Then Return
+                                      renumber.Stop()
+                                      Session.Press(f, "btnID")
+                                      Session.Press(f, "btnSave")
+                                      If f.Visible Then f.DialogResult = DialogResult.Cancel
+                                  End Sub
+        renumber.Start()
+        Session.Press(screen, "btnAutoID")
+        renumber.Dispose()
+        Assert.Equal(code.FixedID & "9042", Value("SELECT OrderID FROM EM_tblOrder WHERE MRowID = 'T9EN'"))
+    End Sub
+
+    <Fact>
     Public Sub Result_SavedOnItsScreenForAnOrdersMachineReopens()
         Exec("DELETE FROM EM_tblResult WHERE MachineID = 'T9E3'")
         Exec("INSERT IGNORE INTO EM_tblCategory (MacCateID, MacCateName1, IsMaint) VALUES ('T9EC', 'Máy bảo trì thử', 1)")
@@ -278,5 +370,42 @@ Public Class EMTests
         Assert.Equal(1, CInt(Value("SELECT iResult FROM EM_tblResult WHERE MachineID = 'T9E3' AND EOMRowID = 'T9EO3'")))
         Dim again = ListOf(Of EM_clsResult)(Session.Open("ER"))
         Assert.Contains(again.ListData.Rows.Cast(Of DataRow), Function(r) CStr(r("MachineID")) = "T9E3")
+    End Sub
+
+    ' The catalogs' prints list their rows; a job's (EWL) and a model's structure (EMLS, from the model's screen) print the one on screen.
+    <Theory>
+    <InlineData("EMC", "", "T9PC Máy dệt in")>
+    <InlineData("EML", "", "T9PM Model in T9PC Máy dệt in")>
+    <InlineData("EMG", "INSERT INTO EM_tblProdLine (ProdLineID, ProdLineName1) VALUES ('T9PG', 'Chuyền in')", "T9PG Chuyền in")>
+    <InlineData("EEL", "INSERT INTO EM_tblMachine (MachineID, MachineName1, ModelID, SeriNo) VALUES ('T9PE', 'Máy in', 'T9PM', 'SN-9')", "T9PE Máy in T9PM Model in")>
+    <InlineData("EJL", "", "T9PJ Thay dầu in")>
+    <InlineData("ESL", "INSERT INTO EM_tblSpot (SpotID, SpotName1) VALUES ('T9PS', 'Xưởng in')", "T9PS Xưởng in")>
+    <InlineData("EWL", "INSERT INTO EM_tblWork (WorkID, WorkName1, ModelID) VALUES ('T9PW', 'Bảo dưỡng in', 'T9PM'); " &
+                "INSERT INTO EM_tblWorkDetail (WorkID, ServiceID, StructureID, iStaff, Duration, iRow) VALUES ('T9PW', 'T9PJ', 'T9PN', 2, 1.5, 1)", "T9PJ Thay dầu in Trục in 2 1.5")>
+    <InlineData("EMLS", "INSERT INTO EM_tblStructureDetail (ChildID, ItemID, PartNo, QtyUM1) VALUES ('T9PN', 'T9PI', 'P-9', 4)", "Trục in T9PI")>
+    Public Sub CatalogPrint_PreviewsTheRowsEntered(code As String, sql As String, shown As String)
+        For Each t In {"EM_tblStructureDetail WHERE ChildID", "EM_tblStructure WHERE ChildID", "EM_tblWorkDetail WHERE WorkID", "EM_tblWork WHERE WorkID",
+                       "EM_tblMachine WHERE MachineID", "EM_tblModel WHERE ModelID", "EM_tblCategory WHERE MacCateID", "EM_tblProdLine WHERE ProdLineID",
+                       "EM_tblService WHERE ServiceID", "EM_tblSpot WHERE SpotID"}
+            Exec("DELETE FROM " & t & " LIKE 'T9P%'")
+        Next
+        Exec("INSERT INTO EM_tblCategory (MacCateID, MacCateName1) VALUES ('T9PC', 'Máy dệt in')")
+        Exec("INSERT INTO EM_tblModel (ModelID, ModelName1, MacCateID) VALUES ('T9PM', 'Model in', 'T9PC')")
+        Exec("INSERT INTO EM_tblService (ServiceID, ServiceName1) VALUES ('T9PJ', 'Thay dầu in')")
+        Exec("INSERT INTO EM_tblStructure (ChildID, ParentID, ModelID, ChildText1) VALUES ('T9PN', 'T9PN', 'T9PM', 'Trục in')")
+        If sql <> "" Then Exec(sql)
+        Dim screen = Session.Open(If(code = "EMLS", "EML", code))
+        If code = "EWL" OrElse code = "EMLS" Then
+            Dim list = ListOf(Of Object)(screen)
+            Dim rows As DataTable = list.ListData
+            list.ListBind.Position = rows.Rows.IndexOf(rows.Rows.Cast(Of DataRow).Single(Function(r) CStr(r(0)) = If(code = "EWL", "T9PW", "T9PM")))
+        End If
+        If code = "EMLS" Then
+            Session.Press(screen, "btnTree")
+            screen = screen.MdiParent.MdiChildren.OfType(Of EM_frmStructure).Single()
+        End If
+        Session.Press(screen, "btnPrint")
+        Dim lines = Session.Printed(screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Last())
+        Assert.Contains(lines, Function(l) String.Join(" ", l.Split({" "c}, StringSplitOptions.RemoveEmptyEntries)).Contains(shown))
     End Sub
 End Class
