@@ -271,7 +271,18 @@ Public Class CBTests
         Assert.Single(Session.Printed(preview), Function(l) (" " & l).Contains(" " & key & " ") AndAlso l.EndsWith(" " & amounts))
     End Sub
 
-    ' A receipt of 100 USD booked at 23,000; revalued at the rate entered, the difference is a receipt (gain) or a payment (loss).
+    ' CBAJ on the currency account at rate, its difference worked out (the tools' Add).
+    Private Shared Function Revalue(rate As Integer) As Form
+        Dim screen = Session.Open("CBAJ")
+        Session.Enter(screen, "cmbCashAcctID", Forg)
+        Session.Enter(screen, "nudOrglRate", CDec(rate))
+        Session.Enter(screen, "cmbPRTypeID", "T9BE")
+        Session.Press(screen, "btnAdd")
+        Return screen
+    End Function
+
+    ' A receipt of 100 USD booked at 23,000; revalued at the rate entered, the difference is a receipt (gain) or a payment (loss);
+    ' revalued again at that rate, nothing is left to adjust.
     <Theory>
     <InlineData(24000, "CR", "100000 0")>
     <InlineData(22500, "CP", "0 50000")>
@@ -279,17 +290,13 @@ Public Class CBTests
         Clear()
         Exec("INSERT INTO GA_tblEntry (MRowID, DocumentDate, TransID, BranchID) VALUES ('T9BU1', DATE_SUB(CURDATE(), INTERVAL 1 DAY), 'CR', '" & JS_BranchID & "')")
         Exec("INSERT INTO GA_tblEntryDetail (RowID, MRowID, AccountID, Debit, OrglAmt, OrglID, OrglRate) VALUES ('T9BU1', 'T9BU1', '" & Forg & "', 2300000, 100, 'USD', 23000)")
-        Dim screen = Session.Open("CBAJ")
-        Session.Enter(screen, "cmbCashAcctID", Forg)
-        Session.Enter(screen, "nudOrglRate", CDec(rate))
-        Session.Enter(screen, "cmbPRTypeID", "T9BE")
-        Session.Press(screen, "btnAdd")
-        Save(screen)
+        Save(Revalue(rate))
         Dim saved = Rows("SELECT CONCAT(e.TransID, ' ', d.AccountID, ' ', CAST(d.Debit AS SIGNED), ' ', CAST(d.Credit AS SIGNED)) FROM GA_tblEntry e JOIN CB_tblVoucher c ON c.MRowID = e.MRowID " &
                          "JOIN GA_tblEntryDetail d ON d.MRowID = e.MRowID WHERE c.CashAcctID = '" & Forg & "' ORDER BY d.iRow")
         Assert.Equal(2, saved.Length)
         Assert.Equal(transID & " " & Forg & " " & cashLine, saved(0))
         Assert.StartsWith(transID & " 413", saved(1))
+        Assert.Equal(0, Session.Find(Of GridView)(Revalue(rate), "dgvDetail").RowCount)
     End Sub
 
     ' The sheet as AP_ImportExcel saves it (its dialog answered OK), read by the tools' Excel button.

@@ -5,7 +5,7 @@ DELIMITER //
 
 -- The cash account's balance in the branch up to Date (iData 0: every data set); the difference between its currency balance at
 -- OrglRate (rounded to the unit) and its base balance goes to the cash account, the other side to the exchange difference account
--- (the first leaf 413*). No difference: no lines.
+-- (the first leaf 413*). No difference: no lines. A line with no currency amount (a revaluation's own) moves the base balance only.
 CREATE PROCEDURE CB_spEvalute_Calc(IN BranchID VARCHAR(10), IN CashAcctID VARCHAR(50), IN `Date` DATE, IN OrglID VARCHAR(10),
     IN OrglRate DECIMAL(18,4), IN iData TINYINT)
 BEGIN
@@ -13,7 +13,7 @@ BEGIN
     DECLARE vBase DECIMAL(18,4) DEFAULT 0;
     DECLARE vDif DECIMAL(18,4) DEFAULT 0;
     DECLARE vAcct VARCHAR(50) DEFAULT '413';
-    SELECT IFNULL(SUM(IF(d.OrglAmt = 0, d.Debit - d.Credit, IF(d.Debit >= d.Credit, d.OrglAmt, -d.OrglAmt))), 0), IFNULL(SUM(d.Debit - d.Credit), 0)
+    SELECT IFNULL(SUM(IF(d.Debit >= d.Credit, d.OrglAmt, -d.OrglAmt)), 0), IFNULL(SUM(d.Debit - d.Credit), 0)
       INTO vOrgl, vBase
       FROM GA_tblEntryDetail d JOIN GA_tblEntry e ON e.MRowID = d.MRowID
      WHERE d.AccountID = CashAcctID AND d.SessionID = '' AND e.BranchID = BranchID AND e.DocumentDate <= `Date`
