@@ -259,13 +259,26 @@ Public Class CBTests
     <InlineData("CB59", "T9BR", "500 0 500")>
     <InlineData("CB81", "T9B-Q1", "900 0 900")>
     <InlineData("CB82", "T9B-Q4", "800 500 300")>
+    <InlineData("CR", Cash, "500 0")>
+    <InlineData("BR", Cash, "700 0")>
+    <InlineData("DP", Cost, "900 900")>
+    <InlineData("DR", Cost, "800 800")>
     Public Sub Report_PrintsItsRowsIntoThePreview(code As String, key As String, amounts As String)
         Clear()
         Request("T9BQ1", "DP", 0, 900D) : Request("T9BQ4", "DR", 0, 800D)
         Voucher("T9BR1", "CR", 0, 500D, "T9BQ4") : Voucher("T9BP1", "CP", 0, 200D)
+        If code = "BR" Then Voucher("T9BB1", "BR", 0, 700D)
         Dim screen = Session.Open(code)
-        Session.Find(Of AP_PrintListed)(screen, "AP_ObjectListed1").Text = Obj
-        Session.Press(screen, "btnPrint")
+        If code.Length = 2 Then
+            ' A document picked in its list prints in its own form (a voucher's print window offers it first).
+            Dim list As Object = Session.Find(Of Object)(screen, "List")
+            list.ListBind.Position = list.ListData.Rows.IndexOf(list.ListData.Select("MRowID LIKE 'T9B%'")(0))
+            If code.StartsWith("D") Then Session.Press(screen, "btnPrint")
+            If Not code.StartsWith("D") Then OnDialog(Of Welvotro.CB.CB_prtVoucherCR)(Sub(f) Session.Press(Session.Find(Of Control)(f, "JS_PrintBar1"), "btnPrint"), Sub() Session.Press(screen, "btnPrint"))
+        Else
+            Session.Find(Of AP_PrintListed)(screen, "AP_ObjectListed1").Text = Obj
+            Session.Press(screen, "btnPrint")
+        End If
         Dim preview = screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Last()
         Assert.Equal(code, preview.ParaFR.ReportID)
         Assert.Single(Session.Printed(preview), Function(l) (" " & l).Contains(" " & key & " ") AndAlso l.EndsWith(" " & amounts))
@@ -280,6 +293,27 @@ Public Class CBTests
         Session.Press(screen, "btnAdd")
         Return screen
     End Function
+
+    ' Two receipts entered one after the other: the second takes the number after the first's.
+    <Fact>
+    Public Sub Voucher_ASecondReceiptTakesTheNextNumber()
+        Clear()
+        For Each amount In {300D, 400D}
+            Dim screen = Session.Open("CR")
+            Session.Press(screen, "btnAdd")
+            Session.Enter(screen, "cmbObjectID", Obj)
+            Session.Enter(screen, "cmbCashAcctID", Cash)
+            Session.Enter(screen, "cmbPRTypeID", "T9BR")
+            Session.Enter(screen, "nudOrglAmt", amount)
+            GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(screen, {New KeyEventArgs(Keys.F8)})
+            Dim lines = Session.Find(Of GridView)(screen, "dgvDetail")
+            lines.SetRowCellValue(1, "AccountID", Cost) : lines.SetRowCellValue(1, "Credit", amount)
+            Save(screen)
+        Next
+        Dim numbers = Rows("SELECT e.DocumentID FROM GA_tblEntry e JOIN CB_tblVoucher c ON c.MRowID = e.MRowID WHERE c.CashAcctID = '" & Cash & "' ORDER BY c.BaseAmt")
+        Assert.Equal(2, numbers.Length)
+        Assert.Equal(CInt(numbers(0).Split("-"c).Last()) + 1, CInt(numbers(1).Split("-"c).Last()))
+    End Sub
 
     ' A receipt of 100 USD booked at 23,000; revalued at the rate entered, the difference is a receipt (gain) or a payment (loss);
     ' revalued again at that rate, nothing is left to adjust.

@@ -201,3 +201,46 @@ INSERT INTO FR_tblFastReportSQL (MRowID, DataID, SQLQuery, IsPivot) VALUES
 ('FRCB1101', 'DT1', 'SELECT * FROM [z@OutputName_CB_tmpLedger1] ORDER BY AccountID, iRow, DocumentDate, DocumentID, MRowID', 1),
 ('FRCB1901', 'DT1', 'SELECT * FROM [z@OutputName_CB_tmpTrial1] ORDER BY AccountID', 1),
 ('FRCB5901', 'DT1', 'SELECT * FROM [z@OutputName_CB_tmpAnalysis1] ORDER BY GroupID, AccountID', 1);
+
+-- The receipts' own forms (CB_prtVoucherCR, CB_prtVoucherBR: CR, BR) over CB_prtVoucher1's table, and the requests' (CB_clsRequire.ListPrint:
+-- DP, DR) over CB_prtRequire's: the document's header (its first row's) above its lines. {T} is the title.
+SET @CB_Voucher = N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="CB_prtVoucher">
+  <Dictionary><TableDataSource Name="DT1" ReferenceName="Data.DT1" Enabled="true"/></Dictionary>
+  <ReportPage Name="Page1">
+    <ReportTitleBand Name="Title1" Width="718.2" Height="28.35"><TextObject Name="t1" Width="718.2" Height="28.35" Text="{T}" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/></ReportTitleBand>
+    <PageHeaderBand Name="Doc1" Top="32.35" Width="718.2" Height="75.6">
+      <TextObject Name="m1" Width="359.1" Height="18.9" Text="Số: [DT1.DocumentID]"/><TextObject Name="m2" Left="359.1" Width="359.1" Height="18.9" Text="Ngày: [DT1.DocumentDate]"/>
+      <TextObject Name="m3" Top="18.9" Width="359.1" Height="18.9" Text="Đối tượng: [DT1.ObjectID] [DT1.ObjectName1]"/><TextObject Name="m4" Left="359.1" Top="18.9" Width="359.1" Height="18.9" Text="Người nộp: [DT1.Payer]"/>
+      <TextObject Name="m5" Top="37.8" Width="359.1" Height="18.9" Text="Lý do: [DT1.Memo1]"/><TextObject Name="m6" Left="359.1" Top="37.8" Width="359.1" Height="18.9" Text="Số tiền: [DT1.BaseAmt0]   Nguyên tệ: [DT1.OrglAmt0] [DT1.OrglID]"/>
+      <TextObject Name="m7" Top="56.7" Width="359.1" Height="18.9" Text="Tài khoản tiền: [DT1.CashAcctID] [DT1.BankNo] [DT1.BankName]"/><TextObject Name="m8" Left="359.1" Top="56.7" Width="359.1" Height="18.9" Text="Kèm theo: [DT1.DocAttach]"/>
+    </PageHeaderBand>
+    <ColumnHeaderBand Name="Head1" Top="111.95" Width="718.2" Height="18.9"><TextObject Name="h1" Width="119.7" Height="18.9" Text="Tài khoản" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h2" Left="119.7" Width="119.7" Height="18.9" Text="Tên tài khoản" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h3" Left="239.4" Width="119.7" Height="18.9" Text="Diễn giải" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h4" Left="359.1" Width="119.7" Height="18.9" Text="Đối tượng" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h5" Left="478.8" Width="119.7" Height="18.9" Text="Nợ" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h6" Left="598.5" Width="119.7" Height="18.9" Text="Có" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/></ColumnHeaderBand>
+    <DataBand Name="Data1" Top="134.85" Width="718.2" Height="18.9" DataSource="DT1"><TextObject Name="d1" Width="119.7" Height="18.9" Text="[DT1.AccountID]"/><TextObject Name="d2" Left="119.7" Width="119.7" Height="18.9" Text="[DT1.AccountName1]"/><TextObject Name="d3" Left="239.4" Width="119.7" Height="18.9" Text="[DT1.Remark1]"/><TextObject Name="d4" Left="359.1" Width="119.7" Height="18.9" Text="[DT1.DebtObjID]"/><TextObject Name="d5" Left="478.8" Width="119.7" Height="18.9" Text="[DT1.Debit]" HorzAlign="Right"/><TextObject Name="d6" Left="598.5" Width="119.7" Height="18.9" Text="[DT1.Credit]" HorzAlign="Right"/></DataBand>
+  </ReportPage>
+</Report>';
+SET @CB_Require = N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="CB_prtRequire">
+  <Dictionary><TableDataSource Name="DT1" ReferenceName="Data.DT1" Enabled="true"/></Dictionary>
+  <ReportPage Name="Page1">
+    <ReportTitleBand Name="Title1" Width="718.2" Height="28.35"><TextObject Name="t1" Width="718.2" Height="28.35" Text="{T}" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/></ReportTitleBand>
+    <PageHeaderBand Name="Doc1" Top="32.35" Width="718.2" Height="75.6">
+      <TextObject Name="m1" Width="359.1" Height="18.9" Text="Số: [DT1.DocumentID]"/><TextObject Name="m2" Left="359.1" Width="359.1" Height="18.9" Text="Ngày: [DT1.DocumentDate]   Hạn: [DT1.RequireDate]"/>
+      <TextObject Name="m3" Top="18.9" Width="359.1" Height="18.9" Text="Đối tượng: [DT1.ObjectID] [DT1.ObjectName1]"/><TextObject Name="m4" Left="359.1" Top="18.9" Width="359.1" Height="18.9" Text="Địa chỉ: [DT1.Address1]"/>
+      <TextObject Name="m5" Top="37.8" Width="359.1" Height="18.9" Text="Nội dung: [DT1.Memo1]"/><TextObject Name="m6" Left="359.1" Top="37.8" Width="359.1" Height="18.9" Text="Người nhận/nộp: [DT1.Payer]"/>
+      <TextObject Name="m7" Top="56.7" Width="359.1" Height="18.9" Text="Ngân hàng: [DT1.BankNo] [DT1.BankName]"/><TextObject Name="m8" Left="359.1" Top="56.7" Width="359.1" Height="18.9" Text="Loại tiền: [DT1.OrglID] [DT1.OrglRate]"/>
+    </PageHeaderBand>
+    <ColumnHeaderBand Name="Head1" Top="111.95" Width="718.2" Height="18.9"><TextObject Name="h1" Width="143.64" Height="18.9" Text="Tài khoản" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h2" Left="143.64" Width="143.64" Height="18.9" Text="Đối tượng" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h3" Left="287.28" Width="143.64" Height="18.9" Text="Diễn giải" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h4" Left="430.92" Width="143.64" Height="18.9" Text="Nguyên tệ" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h5" Left="574.56" Width="143.64" Height="18.9" Text="Số tiền" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/></ColumnHeaderBand>
+    <DataBand Name="Data1" Top="134.85" Width="718.2" Height="18.9" DataSource="DT1"><TextObject Name="d1" Width="143.64" Height="18.9" Text="[DT1.AccountID]"/><TextObject Name="d2" Left="143.64" Width="143.64" Height="18.9" Text="[DT1.DebtObjID]"/><TextObject Name="d3" Left="287.28" Width="143.64" Height="18.9" Text="[DT1.Remark1]"/><TextObject Name="d4" Left="430.92" Width="143.64" Height="18.9" Text="[DT1.OrglAmt]" HorzAlign="Right"/><TextObject Name="d5" Left="574.56" Width="143.64" Height="18.9" Text="[DT1.BaseAmt]" HorzAlign="Right"/></DataBand>
+  </ReportPage>
+</Report>';
+INSERT INTO FR_tblFastReport (MRowID, ReportID, ReportName1, ReportName2, ReportTitle1, ReportTitle2, FolderName, FileName, FileSource, iRow) VALUES
+('FRCBCR01', 'CR', N'Phiếu thu', 'Cash receipt', N'PHIẾU THU', 'CASH RECEIPT', 'CB', 'CB_prtVoucherCR.frx', REPLACE(@CB_Voucher, '{T}', N'PHIẾU THU'), 1),
+('FRCBBR01', 'BR', N'Giấy báo có', 'Bank receipt', N'GIẤY BÁO CÓ', 'BANK RECEIPT', 'CB', 'CB_prtVoucherBR.frx', REPLACE(@CB_Voucher, '{T}', N'GIẤY BÁO CÓ'), 1),
+('FRCBDP01', 'DP', N'Đề xuất chi', 'Payment request', N'ĐỀ XUẤT CHI', 'PAYMENT REQUEST', 'CB', 'CB_prtRequireDP.frx', REPLACE(@CB_Require, '{T}', N'ĐỀ XUẤT CHI'), 1),
+('FRCBDR01', 'DR', N'Đề xuất thu', 'Collection request', N'ĐỀ XUẤT THU', 'COLLECTION REQUEST', 'CB', 'CB_prtRequireDR.frx', REPLACE(@CB_Require, '{T}', N'ĐỀ XUẤT THU'), 1);
+INSERT INTO FR_tblFastReportSQL (MRowID, DataID, SQLQuery, IsPivot) VALUES
+('FRCBCR01', 'DT1', 'SELECT * FROM [z@OutputName_CB_tmpVoucher] ORDER BY DocumentDate, DocumentID, iRow', 1),
+('FRCBBR01', 'DT1', 'SELECT * FROM [z@OutputName_CB_tmpVoucher] ORDER BY DocumentDate, DocumentID, iRow', 1),
+('FRCBDP01', 'DT1', 'SELECT * FROM [z@OutputName_CB_tmpRequire] ORDER BY DocumentDate, DocumentID, iRow', 1),
+('FRCBDR01', 'DT1', 'SELECT * FROM [z@OutputName_CB_tmpRequire] ORDER BY DocumentDate, DocumentID, iRow', 1);
