@@ -51,6 +51,8 @@ Public Class HKTests
         Exec("INSERT IGNORE INTO HK_tblIndex4 (Index4ID, Index4Name1, UMName) VALUES ('HKT1', 'Doanh số', 'đ'), ('HKT2', 'Chuyên cần', 'ngày')")
         Exec("DELETE FROM HR_tblEmpList WHERE EmpRowID LIKE 'HKT%'")
         Exec("INSERT INTO HR_tblEmpList (EmpRowID, EmpID, EmpName, EnterDate) VALUES ('HKT1', 'HKT1', 'Nhân viên 1', '2025-01-01'), ('HKT2', 'HKT2', 'Nhân viên 2', '2025-01-01')")
+        Exec("INSERT IGNORE INTO HK_tblClassList (ClassID, ClassName1) VALUES ('CL2', 'Nhóm')")
+        Exec("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, IsDepartment) VALUES ('HKTD', 'Phòng thử', 1)")
     End Sub
 
     ' Adds a sheet on HKG1 with the two indicators weighted w1 and w2 and the employees, and presses save.
@@ -100,20 +102,6 @@ Public Class HKTests
         Assert.NotEqual(1, CType(screen, JS_Form).iStatus)
         Assert.Equal("Lần một", CStr(Scalar("SELECT GROUP_CONCAT(Memo1) FROM HK_tblGoal")))
     End Sub
-    <Fact>
-    Public Sub Goal_PrintsTheSavedSheetsIndicatorsIntoThePreview()
-        Rows()
-        Dim screen = AddGoal("In mục tiêu", 70, 30, "HKT1")
-        Session.Press(screen, "btnPrint")
-        Assert.Equal("HKG1", screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single().ParaFR.ReportID)
-        With JS_SVR
-            .SqlCmdType = CommandType.Text
-            .SqlText = "SELECT CONCAT(Memo1, ' ', Index4ID, ' ', CAST(ScoreG4 AS SIGNED), ' ', EmpCount) FROM `z" & JS_OutputName & "_HK_prtGoal` ORDER BY Index4ID"
-            .SqlParaClear()
-            Assert.Equal({"In mục tiêu HKT1 70 1", "In mục tiêu HKT2 30 1"}, .ReturnDataTable().Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
-        End With
-    End Sub
-
     ' HKZ3, run on every department and employee (the pickers' '%'): each rating line takes its employee's own result score (class CL1) and its department's group score of the
     ' rating's period; results of other periods don't count.
     <Fact>
@@ -212,5 +200,118 @@ Public Class HKTests
         Dim screen = Session.Open(code)
         Session.Press(screen, "btnPrint")
         Assert.Contains(Session.Printed(screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Last()), Function(t) t.Contains(shown))
+    End Sub
+
+    ' A group goal on HKG2 (class CL2): both indicators at 50, the target group HKTD and the staff member HKT2.
+    Private Shared Function AddGroupGoal() As Form
+        Dim screen = Session.Open("HKG2")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "txtMemo1", "Mục tiêu nhóm")
+        Dim goal = Session.Find(Of HK.HK_clsGoal)(screen, "List")
+        For Each id In {"HKT1", "HKT2"}
+            With goal.Index4New() : .Item("Index4ID") = id : .Item("ScoreG4") = 50 : .Item("ValueG4") = 10 : End With
+        Next
+        goal.ObjNew().Item("ObjectID") = "HKTD"
+        goal.EmpNew().Item("EmpRowID") = "HKT2"
+        Session.Press(screen, "btnSave")
+        Return screen
+    End Function
+
+    ' A result on HKR1 or HKR2 for the goal's object, picked as the user picks it, its goal's indicators taken from the tools (btnGoal);
+    ' each reaches 8 and scores 40.
+    Private Shared Function AddResult(code As String) As Form
+        Dim screen = Session.Open(code)
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "txtMemo1", "Kết quả kỳ")
+        Dim box = Session.Find(Of JS_TextButton)(screen, "txtObjID")
+        OnDialog(Of HK.HK_frmResultGet)(Sub(f) Session.Press(f, "btnPrint"), Sub() box.PerformClick(box.Properties.Buttons(0)))
+        Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabDetail")
+        tabs.GetType().GetMethod("RaiseHeaderButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(tabs, {tabs.CustomHeaderButtons(0)})
+        Session.Press(screen, "btnGoal")
+        For Each r As DataRow In Session.Find(Of HK.HK_clsResult)(screen, "List").IndexData.Rows
+            r("ValueR4") = 8 : r("ScoreR4") = 40
+        Next
+        Session.Press(screen, "btnSave")
+        Return screen
+    End Function
+
+    ' A rating (HKP) or bonus (HKB) sheet of the department HKTD with HKT1's line.
+    Private Shared Function AddSheet(code As String) As Form
+        Dim screen = Session.Open(code)
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "cmbBranchID", JS_BranchID) : Session.Enter(screen, "cmbDepartID", "HKTD") : Session.Enter(screen, "txtMemo1", "Phiếu in")
+        Dim lines = CType(CallByName(Session.Find(Of Object)(screen, "List"), "DetailData", CallType.Get), DataTable)
+        Dim line = lines.NewRow()
+        JS_FixNull(line)
+        line("EmpRowID") = "HKT1" : line("EmpID") = "HKT1" : line("EmpName") = "Nhân viên 1"
+        lines.Rows.Add(line)
+        Session.Press(screen, "btnSave")
+        Return screen
+    End Function
+
+    ' The catalogs' boxes for a new row: code, name and the parent it hangs under (HKI2-HKI4 under HKT0's levels, HKAZ under CL1).
+    Private Shared ReadOnly Catalogs As New Dictionary(Of String, String()) From {
+        {"HKI1", {"HK_tblIndex1", "txtIndex1ID", "txtIndex1Name1"}},
+        {"HKI2", {"HK_tblIndex2", "txtIndex2ID", "txtIndex2Name1", "cmbIndex1ID"}}, {"HKI3", {"HK_tblIndex3", "txtIndex3ID", "txtIndex3Name1", "cmbIndex2ID"}},
+        {"HKI4", {"HK_tblIndex4", "txtIndex4ID", "txtIndex4Name1", "cmbIndex3ID"}}, {"HKAZ", {"HK_tblRankList", "txtRankID", "txtRankName", "cmbClassID"}}}
+
+    ' Each Print a screen offers, on a row entered there (HKC's classes only the maker adds): the preview shows the sheet's header
+    ' field (or the list's title) and the row; HKI4's value list (HKI4X) prints from its window over an indicator valued from a list.
+    <Theory>
+    <InlineData("HKG1", "Diễn giải: Mục tiêu in", "HKT1 Doanh số đ")>
+    <InlineData("HKG2", "Tên nhóm: Nhóm", "HKT2 Chuyên cần ngày")>
+    <InlineData("HKR1", "Họ tên: Nhân viên 1", "HKT1 Doanh số đ")>
+    <InlineData("HKR2", "Tên đối tượng: Phòng thử", "HKT2 Chuyên cần ngày")>
+    <InlineData("HKP", "Tên bộ phận: Phòng thử", "HKT1 Nhân viên 1")>
+    <InlineData("HKB", "Tên bộ phận: Phòng thử", "HKT1 Nhân viên 1")>
+    <InlineData("HKC", "PHÂN LỚP ĐỐI TƯỢNG", "CL2 Nhóm")>
+    <InlineData("HKI1", "CHỈ TIÊU ĐÁNH GIÁ: CẤP 1", "HKTP Mục in")>
+    <InlineData("HKI2", "CHỈ TIÊU ĐÁNH GIÁ: CẤP 2", "HKTP Mục in HKT0 Cấp 1")>
+    <InlineData("HKI3", "CHỈ TIÊU ĐÁNH GIÁ: CẤP 3", "HKTP Mục in HKT0 Cấp 2")>
+    <InlineData("HKI4", "CHỈ TIÊU ĐÁNH GIÁ: CẤP 4", "Cấp 1 Cấp 2 Cấp 3 HKTP Mục in")>
+    <InlineData("HKAZ", "BẢNG XẾP LOẠI KẾT QUẢ ĐÁNH GIÁ", "CL1 Cá nhân HKTP Mục in")>
+    <InlineData("HKI4X", "GIÁ TRỊ ĐÁNH GIÁ", "HKT1 Doanh số HKTP Mục in")>
+    Public Sub Print_PreviewsTheRowEnteredOnItsScreen(code As String, head As String, line As String)
+        Exec("DELETE FROM HK_tblResultIndex4") : Exec("DELETE FROM HK_tblResult") : Exec("DELETE FROM HK_tblRatingDetail") : Exec("DELETE FROM HK_tblRating")
+        Exec("DELETE FROM HK_tblBonusDetail") : Exec("DELETE FROM HK_tblBonus") : Exec("DELETE FROM HK_tblIndex4Val WHERE ValueID = 'HKTP'")
+        Rows()
+        Exec("INSERT IGNORE INTO HK_tblIndex1 (Index1ID, Index1Name1) VALUES ('HKT0', 'Cấp 1')")
+        Exec("INSERT IGNORE INTO HK_tblIndex2 (Index2ID, Index2Name1, Index1ID) VALUES ('HKT0', 'Cấp 2', 'HKT0')")
+        Exec("INSERT IGNORE INTO HK_tblIndex3 (Index3ID, Index3Name1, Index2ID) VALUES ('HKT0', 'Cấp 3', 'HKT0')")
+        Dim screen As Form
+        Select Case code
+            Case "HKG1" : screen = AddGoal("Mục tiêu in", 70, 30, "HKT1")
+            Case "HKG2" : screen = AddGroupGoal()
+            Case "HKR1" : AddGoal("Mục tiêu in", 70, 30, "HKT1") : screen = AddResult(code)
+            Case "HKR2" : AddGroupGoal() : screen = AddResult(code)
+            Case "HKP", "HKB" : screen = AddSheet(code)
+            Case "HKC" : screen = Session.Open(code)
+            Case "HKI4X"
+                Exec("UPDATE HK_tblIndex4 SET ValueRule = 'L' WHERE Index4ID = 'HKT1'")
+                screen = Session.Open("HKI4")
+                Dim grid = Session.Find(Of GridView)(screen, "dgvList")
+                grid.FocusedRowHandle = Enumerable.Range(0, grid.RowCount).Single(Function(i) CStr(grid.GetRowCellValue(i, "Index4ID")) = "HKT1")
+                OnDialog(Of HK.HK_frmIndex4Val)(Sub(f)
+                                                    Session.Press(f, "btnAdd")
+                                                    Session.Enter(f, "txtValueID", "HKTP") : Session.Enter(f, "txtValueName1", "Mục in")
+                                                    Session.Press(f, "btnSave")
+                                                    Session.Press(f, "btnPrint")
+                                                End Sub, Sub() Session.Press(screen, "btnValue"))
+            Case Else
+                Dim boxes = Catalogs(code)
+                Exec("DELETE FROM " & boxes(0) & " WHERE " & boxes(1).Substring(3) & " = 'HKTP'")
+                screen = Session.Open(code)
+                Session.Press(screen, "btnAdd")
+                Session.Enter(screen, boxes(1), "HKTP") : Session.Enter(screen, boxes(2), "Mục in")
+                If boxes.Length > 3 Then Session.Enter(screen, boxes(3), If(code = "HKAZ", "CL1", "HKT0"))
+                Session.Press(screen, "btnSave")
+        End Select
+        If code <> "HKI4X" Then
+            Assert.Equal(1, CType(screen, JS_Form).iStatus)
+            Session.Press(screen, "btnPrint")
+        End If
+        Dim shown = Session.Printed(Application.OpenForms.OfType(Of Welvotro.FR.FR_frmMaster).Last())
+        Assert.Contains(shown, Function(t) t.Contains(head))
+        Assert.Contains(shown, Function(t) t.Contains(line))
     End Sub
 End Class
