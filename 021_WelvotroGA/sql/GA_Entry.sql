@@ -213,7 +213,7 @@ BEGIN
 END //
 
 -- Stages one line of a save under SessionID; a new line gets its key here. The blank line the grid keeps last (no account, no
--- amount, which the screens' checks pass over) is not staged.
+-- amount, which the screens' checks pass over) is not staged; a line with no currency (its account names none) is in VND.
 CREATE PROCEDURE GA_spEntryDetail_Save(IN SessionID VARCHAR(20), IN RowID VARCHAR(20), IN MRowID VARCHAR(20), IN AccountID VARCHAR(50),
     IN Debit DECIMAL(18,4), IN Credit DECIMAL(18,4), IN OrglAmt DECIMAL(18,4), IN DebtObjID VARCHAR(50), IN DebtID VARCHAR(50),
     IN OrglID VARCHAR(10), IN OrglRate DECIMAL(18,4), IN ProjID VARCHAR(50), IN JobID VARCHAR(50), IN CostID VARCHAR(50),
@@ -230,7 +230,7 @@ BEGIN
             ProjID, JobID, CostID, Remark1, Remark2, OffsetID, VatID, VatAcctID, BaseAmtBefVat, BaseAmtVat, InvName, InvAddr, InvForm,
             InvSeri, InvNo, InvDate, InvCode, InvRemark, InvMode, InvRank, IsImpInv, CFID, BankRowID, PRDRowID, PRMRowID, iRow)
         VALUES (vID, '', SessionID, IFNULL(AccountID, ''), IFNULL(Debit, 0), IFNULL(Credit, 0), IFNULL(OrglAmt, 0), IFNULL(DebtObjID, ''),
-            IFNULL(DebtID, ''), IFNULL(OrglID, 'VND'), IFNULL(OrglRate, 1), IFNULL(ProjID, ''), IFNULL(JobID, ''), IFNULL(CostID, ''),
+            IFNULL(DebtID, ''), IFNULL(NULLIF(OrglID, ''), 'VND'), IFNULL(OrglRate, 1), IFNULL(ProjID, ''), IFNULL(JobID, ''), IFNULL(CostID, ''),
             IFNULL(Remark1, ''), IFNULL(Remark2, ''), IFNULL(OffsetID, '1'), IFNULL(VatID, ''), IFNULL(VatAcctID, ''),
             IFNULL(BaseAmtBefVat, 0), IFNULL(BaseAmtVat, 0), IFNULL(InvName, ''), IFNULL(InvAddr, ''), IFNULL(InvForm, ''),
             IFNULL(InvSeri, ''), IFNULL(InvNo, ''), InvDate, IFNULL(InvCode, ''), IFNULL(InvRemark, ''), IFNULL(InvMode, ''),
