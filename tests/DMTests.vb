@@ -28,7 +28,7 @@ Public Class DMTests
         Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('T7A', 'Phải thu thử', 3), ('131T7', 'Phải thu thử', 3)")
         Exec("INSERT IGNORE INTO CL_tblForgList (ForgID, ForgName, FixedRate) VALUES ('VND', 'Đồng', 1)")
         Exec("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, StaffID, IsCustomer, IsEmployee, DebtRecAcctID, OrglID) VALUES ('T7O', 'Khách thử', 'T7O', 1, 1, 'T7A', 'VND')")
-        Exec("DELETE FROM GA_tblEntryDetail WHERE DebtID LIKE 'T7%' OR MRowID IN (SELECT e.MRowID FROM GA_tblEntry e WHERE e.DocumentID LIKE 'T7%')")
+        Exec("DELETE FROM GA_tblEntryDetail WHERE DebtID LIKE 'T7%' OR AccountID IN ('131T7', '111T7') OR MRowID IN (SELECT e.MRowID FROM GA_tblEntry e WHERE e.DocumentID LIKE 'T7%')")
         Exec("DELETE FROM GA_tblEntry WHERE DocumentID LIKE 'T7%'")
         Exec("DELETE FROM GA_tblEntry WHERE MRowID LIKE 'T7%'")
         Exec("DELETE FROM DM_tblDebtList WHERE RefID LIKE 'T7%'")
@@ -365,6 +365,73 @@ Public Class DMTests
         Dim grid = Session.Find(Of GridView)(ledger, "dgbGrid1")
         Assert.Equal({"T7U/T7R"}, Enumerable.Range(0, grid.RowCount).Select(Function(i) grid.GetRowCellValue(i, "RefID") & "/" & grid.GetRowCellValue(i, "DocumentID")).ToArray())
         ledger.Close()
+        screen.Close()
+    End Sub
+
+    ' DMI's status button shows the run focused in its list in the status panel, whose Close closes the run.
+    <Fact>
+    Public Sub InterestRunShowsInTheStatusPanel()
+        Exec("DELETE FROM DM_tblInterest WHERE MRowID = 'T7I'")
+        Exec("INSERT INTO DM_tblInterest (MRowID, BranchID, DebtAcctID, Date1, Date2, Memo1, CreatorID) VALUES ('T7I', '" & JS_BranchID & "', 'T7A', CURDATE() - INTERVAL 29 DAY, CURDATE(), 'T7 lãi tháng', 'ADMIN')")
+        Dim screen = Session.Open("DMI")
+        Dim list = Session.Find(Of GridView)(screen, "dgvList")
+        list.FocusedRowHandle = Enumerable.Range(0, list.RowCount).Single(Function(i) CStr(list.GetRowCellValue(i, "MRowID")) = "T7I")
+        Dim group = Session.Find(Of DevExpress.XtraEditors.GroupControl)(screen, "JS_GroupControl1")
+        group.PerformCustomButtonClick(group.CustomHeaderButtons.Cast(Of DevExpress.XtraEditors.ButtonPanel.IBaseButton).Single())
+        Dim bar = screen.MdiParent.Controls.Find("pnlSide", True)(0).Controls.OfType(Of AP_EntryBar).Single()
+        Assert.Equal({"T7I", "ADMIN"}, {Session.Find(Of Control)(bar, "txtDocumentID").Text, Session.Find(Of Control)(bar, "txtCreatorID").Text})
+        Session.Press(bar, "btnCL")
+        Assert.Equal({"2"}, Rows("SELECT iClosed FROM DM_tblInterest WHERE MRowID = 'T7I'"))
+        screen.Close()
+    End Sub
+
+    ' A cash receipt (CR) of 5,000,000 on the receivable 131T7 of a 7,700,000 sale: the account names no currency, the receipt's line
+    ' is in VND as the sale's, so DM71 shows T7O once, with the sale, the receipt and the 2,700,000 left.
+    <Fact>
+    Public Sub ReceiptOnAReceivableShowsInTheObjectTrial()
+        Clear()
+        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount, OrglID) VALUES ('111T7', 'Tiền mặt thử', 1, 'VND')")
+        Exec("INSERT IGNORE INTO CL_tblPRTypeList (PRTypeID, PRTypeName1, iPRType) VALUES ('T7R', 'Thu thử', 1)")
+        Exec("INSERT INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, TransID, BranchID) VALUES ('T7G', 'T7G', CURDATE(), 'GJ', '" & JS_BranchID & "')")
+        Exec("INSERT INTO GA_tblEntryDetail (RowID, MRowID, AccountID, Debit, OrglID, DebtObjID, iRow) VALUES ('T7G1', 'T7G', '131T7', 7700000, 'VND', 'T7O', 1)")
+        JS_dtAcct = Nothing
+        Dim screen = Session.Open("CR")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "cmbObjectID", "T7O")
+        Session.Enter(screen, "cmbCashAcctID", "111T7")
+        Session.Enter(screen, "cmbPRTypeID", "T7R")
+        Session.Enter(screen, "nudOrglAmt", 5000000D)
+        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(screen, {New KeyEventArgs(Keys.F8)})
+        Dim lines = Session.Find(Of GridView)(screen, "dgvDetail")
+        lines.SetRowCellValue(1, "AccountID", "131T7")
+        lines.SetRowCellValue(1, "Credit", 5000000D)
+        Using Session.Answer(DialogResult.Cancel)
+            Session.Press(screen, "btnSave")
+        End Using
+        screen = Session.Open("DM71")
+        Session.Find(Of AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date1 = Today.AddDays(-10)
+        Session.Find(Of AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date2 = Today
+        Session.Find(Of AP_ucPrintListed)(screen, "AP_AcctListed1").Text = "131T7"
+        Session.Press(screen, "btnGrid")
+        Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
+        Assert.Equal({"T7O VND 7700000.0000 5000000.0000 2700000.0000"}, Enumerable.Range(0, grid.RowCount).Select(Function(i) String.Join(" ",
+            {"ObjectID", "OrglID", "BaseDebB", "BaseCrdB", "BaseDebC"}.Select(Function(c) grid.GetRowCellValue(i, c).ToString()))).ToArray())
+        screen.Close()
+    End Sub
+
+    ' The Print of the debt documents (DM) and of the credit contracts (DMC) shows their rows on the code's template.
+    <Theory>
+    <InlineData("DM", "T7D8")>
+    <InlineData("DMC", "T7C8")>
+    Public Sub ListPrintShowsItsRows(code As String, id As String)
+        Clear()
+        Exec("INSERT INTO DM_tblDebtList (DebtID, RefID, DebtDate, DebtAcctID, DebtObjID) VALUES ('T7D8', 'T7D8', CURDATE(), 'T7A', 'T7O')")
+        Exec("INSERT IGNORE INTO DM_tblCredit (CreditID, AcctID, BankID) VALUES ('T7C8', '3417', 'T7O')")
+        Dim screen = Session.Open(code)
+        Session.Press(screen, "btnPrint")
+        Dim report = screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single()
+        Assert.Contains(Session.Printed(report), Function(l) l.StartsWith(id & " "))
+        report.Close()
         screen.Close()
     End Sub
 

@@ -414,6 +414,9 @@ Public Class DM_frmDebtList
             If .ListSave Then iStatus = 1
         End With
     End Sub
+    Private Sub JS_ActionBar1_ClickPrint(ByVal Sender As System.Object, ByVal e As System.EventArgs) Handles JS_ActionBar1.ClickPrint
+        List.ListPrint()
+    End Sub
     Private Sub JS_ActionBar1_ClickUndo(ByVal Sender As System.Object, ByVal e As System.EventArgs) Handles JS_ActionBar1.ClickUndo
         Select Case iStatus
             Case 2
