@@ -35,6 +35,8 @@ Public Class HRTests
         Exec("DELETE FROM HR_tblEmpSalaryA WHERE RowID = 'THR1P'")
         Exec("DELETE FROM HR_tblMaternityDetail WHERE RowID = 'THR1P'")
         Exec("DELETE FROM HT_tblShiftList WHERE ShiftID = 'THRS'")
+        Exec("DELETE FROM HR_tblFoods WHERE MRowID = 'THR1P'")
+        Exec("DELETE FROM HR_tblFoodsList WHERE FoodsID = 'THRF'")
         For Each t In {"Allowance", "AllowanceApply", "AllowanceGift"}
             Exec("DELETE FROM HR_tbl" & t & " WHERE AllowanceID IN ('THRA', 'THRG')")
         Next
@@ -139,6 +141,26 @@ Public Class HRTests
         Assert.Equal("0071000123", CStr(saved.Rows(0)("AcctNo")))
         Assert.Equal(#2026-01-01#, CDate(saved.Rows(0)("Date1")))
         Assert.Equal("0071000123", CStr(Session.Find(Of GridView)(screen, "dgvBank").GetRowCellValue(0, "AcctNo")))
+    End Sub
+
+    ' HRE's lock button (CL_frmLock) locks the checked employee, who comes back locked, and unlocks him (his code, THR1K, not his row's key).
+    <Fact>
+    Public Sub EmpList_LockButtonLocksAndUnlocksTheEmployee()
+        Employee()
+        Exec("UPDATE HR_tblEmpList SET EmpID = 'THR1K' WHERE EmpRowID = '" & Emp & "'")
+        For Each locked In {True, False}
+            Dim screen = Session.Open("HRE")
+            Dim list = Session.Find(Of JS_GridView)(screen, "dgvList")
+            list.CheckSelection.SelectRow(RowOf(list, "EmpID", "THR1K"), True)
+            Dim group = Session.Find(Of DevExpress.XtraEditors.GroupControl)(screen, "grbList")
+            group.PerformCustomButtonClick(group.CustomHeaderButtons(0))
+            OnDialog(Of Welvotro.AP.CL_frmLock)(Sub(f)
+                                                   Session.Enter(f, "opt", CByte(If(locked, 1, 0)))
+                                                   Session.Press(f, "btnSave")
+                                               End Sub, Sub() Session.Press(screen, "btnLock"))
+            list = Session.Find(Of JS_GridView)(Session.Open("HRE"), "dgvList")
+            Assert.Equal(locked, CBool(list.GetRowCellValue(RowOf(list, "EmpID", "THR1K"), "IsLocked")))
+        Next
     End Sub
 
     <Fact>
@@ -286,6 +308,41 @@ Public Class HRTests
         preview.Close()
         screen.Close()
         If code <> "HR79" Then Assert.Contains(Emp, texts)
+        Assert.Contains(shown, texts)
+    End Sub
+
+    ' The screens' prints: HRE's record and card (the print dialog's choice), HRM's case, HRFU's meal document (the current row) and
+    ' HRFL's meal list each preview their template over the rows the print procedure wrote.
+    <Theory>
+    <InlineData("HRE1", "Nhân viên HR")>
+    <InlineData("HRE2", "Nhân viên HR")>
+    <InlineData("HRM", "Khám thai THR1")>
+    <InlineData("HRFU", "Suất ăn HR")>
+    <InlineData("HRFL", "Suất ăn HR")>
+    Public Sub Screens_PrintTheirRows(print As String, shown As String)
+        Employee()
+        Exec("INSERT INTO HR_tblFoodsList (FoodsID, FoodsName, Price) VALUES ('THRF', 'Suất ăn HR', 25000)")
+        Exec("INSERT INTO HR_tblFoods (MRowID, BranchID, PeriodID, Memo1) VALUES ('THR1P', 'CN01', '" & JS_PeriodID & "', 'Suất ăn THR1')")
+        Exec("INSERT INTO HR_tblFoodsEmp (MRowID, EmpRowID, FoodsID, WorkDate, Quantity, Amount) VALUES ('THR1P', '" & Emp & "', 'THRF', CURDATE(), 1, 25000)")
+        Exec("INSERT INTO HR_tblMaternity (MRowID, EmpRowID, FetusDate, Memo1) VALUES ('THR1P', '" & Emp & "', CURDATE(), 'Thai sản THR1')")
+        Exec("INSERT INTO HR_tblMaternityDetail (RowID, MRowID, AlertDate, Remark) VALUES ('THR1P', 'THR1P', CURDATE(), 'Khám thai THR1')")
+        Dim screen = Session.Open(If(print.StartsWith("HRE"), "HRE", print))
+        Dim list = Session.Find(Of GridView)(screen, "dgvList")
+        If print <> "HRFL" Then list.FocusedRowHandle = RowOf(list, If(print = "HRFU", "MRowID", "EmpID"), If(print = "HRFU", "THR1P", Emp))
+        Application.DoEvents()
+        Dim press As Action = Sub() Session.Press(Session.Find(Of Control)(screen, "JS_ActionBar1"), "btnPrint")
+        If print.StartsWith("HRE") Then
+            OnDialog(Of HR_prtEmpList)(Sub(f)
+                                           Session.Enter(f, "JS_RadioGroup1", print)
+                                           Session.Press(Session.Find(Of Control)(f, "JS_PrintBar1"), "btnPrint")
+                                       End Sub, press)
+        Else
+            press()
+        End If
+        Dim preview = screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Last()
+        Dim texts = String.Join(" ", Session.Printed(preview))
+        preview.Close()
+        Assert.Contains(If(print = "HRFL", "THRF", Emp), texts)
         Assert.Contains(shown, texts)
     End Sub
 End Class

@@ -34,6 +34,7 @@ CREATE TABLE HR_tblEmpList (
     SizeShoes     VARCHAR(20)   NOT NULL DEFAULT '',
     Introducedby  VARCHAR(100)  NOT NULL DEFAULT '',
     Remark        VARCHAR(250)  NOT NULL DEFAULT '',
+    IsLocked      BOOLEAN       NOT NULL DEFAULT 0,
     Avatar        LONGBLOB      NULL,
     CreatorID     VARCHAR(20)   NOT NULL DEFAULT '',
     CreatedDate   DATETIME(6)   NOT NULL DEFAULT CURRENT_TIMESTAMP(6),
@@ -73,15 +74,14 @@ CREATE TABLE HR_tblEmpQuit (
     KEY (EmpRowID, Date1)
 );
 
--- The employees as the pickers (CL_tblIDMap 'HRE') list them today: the department of the job in force, and whether a leave for good has begun
--- (IsQuited, which HT's pickers read as IsLocked).
+-- The employees as the pickers (CL_tblIDMap 'HRE') list them today: the department of the job in force, whether a leave for good has begun
+-- (IsQuited), and the employee's lock (IsLocked), which the lock button (CL_spIDLock_Set) writes through this view.
 CREATE VIEW HR_vwEmpPrint AS
-SELECT v.*, v.IsQuited AS IsLocked FROM (
 SELECT e.EmpRowID, e.EmpID, e.EmpName, IFNULL(j.DepartID, '') AS DepartID3,
-       EXISTS (SELECT 1 FROM HR_tblEmpQuit q WHERE q.EmpRowID = e.EmpRowID AND q.iPause = 0 AND q.Date1 <= CURDATE()) AS IsQuited
+       EXISTS (SELECT 1 FROM HR_tblEmpQuit q WHERE q.EmpRowID = e.EmpRowID AND q.iPause = 0 AND q.Date1 <= CURDATE()) AS IsQuited, e.IsLocked
   FROM HR_tblEmpList e
   LEFT JOIN HR_tblEmpJob j ON j.RowID = (SELECT j2.RowID FROM HR_tblEmpJob j2 WHERE j2.EmpRowID = e.EmpRowID AND j2.Date1 <= CURDATE()
-                                          ORDER BY j2.Date1 DESC LIMIT 1)) v;
+                                          ORDER BY j2.Date1 DESC LIMIT 1);
 
 DELIMITER //
 
@@ -100,7 +100,7 @@ BEGIN
     SELECT e.EmpRowID, e.EmpID, e.EmpName, e.EnterDate, e.JoinDate, e.InsurDate, e.BirthDay, e.BirthPlaceID, e.PermanentAddr, e.TaxCode,
            e.InsurCode, e.IDCard, e.IDDate, e.IDPlace, e.SexID, e.AcademicID, e.MaritalID, e.ReligionID, e.EthnicID, e.NationID,
            e.P_Mobile, e.P_Email, e.P_Facebook, e.O_Tel, e.O_Email, e.Health, e.Height, e.Weight, e.SizeShirt, e.SizeTrousers, e.SizeShoes,
-           e.Introducedby, e.Remark, e.CreatorID, e.CreatedDate,
+           e.Introducedby, e.Remark, e.IsLocked, e.CreatorID, e.CreatedDate,
            IFNULL(j.BranchID, '') AS BranchID3, IFNULL(j.DepartID, '') AS DepartID3, IFNULL(o.ObjectName1, '') AS DepartName,
            IFNULL(j.JobTitleID, '') AS JobTitleID3, IFNULL(t.JobTitleName1, '') AS JobTitleName1,
            EXISTS (SELECT 1 FROM HR_tblEmpQuit q WHERE q.EmpRowID = e.EmpRowID AND q.iPause = 0 AND q.Date1 <= OnDate) AS IsQuited
@@ -114,7 +114,7 @@ END //
 CREATE PROCEDURE HR_spEmpList_Find(IN UserID VARCHAR(20), IN MenuID VARCHAR(10), IN IsAllow BOOLEAN, IN `Where` TEXT)
 BEGIN
     CALL HR_spEmpList_OnDate(CURDATE());
-    SET @HR_sql = CONCAT('SELECT E.* FROM (SELECT T.*, T.IsQuited AS IsLocked, T.BranchID3 AS BranchID, T.DepartID3 AS DepartID FROM HR_tmpEmp T) E ',
+    SET @HR_sql = CONCAT('SELECT E.* FROM (SELECT T.*, T.BranchID3 AS BranchID, T.DepartID3 AS DepartID FROM HR_tmpEmp T) E ',
                          IFNULL(`Where`, ''), ' ORDER BY E.EmpID');
     PREPARE HR_stmt FROM @HR_sql;
     EXECUTE HR_stmt;

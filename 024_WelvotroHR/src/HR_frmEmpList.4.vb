@@ -86,7 +86,7 @@ Partial Public Class HR_frmEmpList
         If dgvList.CheckSelection.SelectedCount <= 0 Then Exit Sub
         flpTools.Options.CloseOnOuterClick = False
         Dim Form = New AP.CL_frmLock With {
-            .ColID = "EmpRowID",
+            .ColID = "EmpID",
             .GridView = dgvList,
             .MenuAllow = MenuAllow
         }

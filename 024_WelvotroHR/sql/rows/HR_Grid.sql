@@ -82,7 +82,7 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('HRE', 'BirthDay', 'BirthDay', N'Ngày sinh', 90, 3, 0, '', 6, 0, 0, 1),
 ('HRE', 'EnterDate', 'EnterDate', N'Ngày vào', 90, 3, 0, '', 7, 0, 0, 1),
 ('HRE', 'P_Mobile', 'P_Mobile', N'Di động', 100, 4, 0, '', 8, 0, 0, 1),
-('HRE', 'IsLocked', 'IsLocked', N'Nghỉ', 60, 1, 5, '', 9, 0, 0, 1),
+('HRE', 'IsLocked', 'IsLocked', N'Khóa', 60, 1, 5, '', 9, 0, 0, 1),
 ('HREC', 'DocumentID', 'DocumentID', N'Số HĐ', 100, 4, 0, '', 1, 0, 0, 1),
 ('HREC', 'DocumentDate', 'DocumentDate', N'Ngày ký', 90, 3, 0, '', 2, 0, 0, 1),
 ('HREC', 'ContractID', 'ContractID', N'Loại HĐ', 70, 4, 0, '', 3, 0, 0, 1),

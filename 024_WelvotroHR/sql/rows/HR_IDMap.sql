@@ -1,3 +1,4 @@
--- Start-up rows: the employee list in CL_tblIDMap, which the employee picker (HR_cmbEmpList.ShowFind, AP_frmPrintListed's 'HRE') reads;
+-- Start-up rows: the employee list in CL_tblIDMap, which the employee picker (HR_cmbEmpList.ShowFind, AP_frmPrintListed's 'HRE') reads
+-- and HRE's lock button (CL_spIDLock_Set, by EmpID) writes IsLocked through;
 -- the allowance kinds, which HRA's change of code (CL_frmReID) renames.
 INSERT INTO CL_tblIDMap (CLID, TblName, KeyName, NameCol) VALUES ('HRE', 'HR_vwEmpPrint', 'EmpID', 'EmpName'), ('HRA', 'HR_tblAllowance', 'AllowanceID', 'AllowanceName1');

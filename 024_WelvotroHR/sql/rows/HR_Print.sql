@@ -274,3 +274,60 @@ INSERT INTO FR_tblFastReportSQL (MRowID, DataID, SQLQuery, IsPivot) VALUES
 ('FRHR7701', 'DT1', 'SELECT * FROM [z@OutputName_HR_tmpEmpUniform2] ORDER BY DocumentDate, EmpID', 1),
 ('FRHR7901', 'DT1', 'SELECT * FROM [z@OutputName_HR_tmpEmpCount1] ORDER BY DepartID, JobTitleID', 1),
 ('FRHR8001', 'DT1', 'SELECT * FROM [z@OutputName_HR_tmpViewChange1] ORDER BY ChangeDate, EmpID', 1);
+-- The screens' prints: HRE's employee record and cards (HR_prtEmpList's choices HRE1, HRE2; HRE3 is the Word contract), HRM's case with
+-- its reminders, HRFU's document with its meal lines (the header's fields above the lines), each over the table its print procedure writes;
+-- HRFL's meal list over the catalog itself (its Print runs no procedure).
+INSERT INTO FR_tblFastReport (MRowID, ReportID, ReportName1, ReportName2, ReportTitle1, ReportTitle2, FolderName, FileName, FileSource, iRow) VALUES
+('FRHRE101', 'HRE1', N'Thông tin nhân viên', 'HRE1', N'THÔNG TIN NHÂN VIÊN', 'HRE1', 'HR', 'HRE1.frx', N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="HRE1">
+  <Dictionary><TableDataSource Name="DT1" ReferenceName="Data.DT1" Enabled="true"/></Dictionary>
+  <ReportPage Name="Page1">
+    <ReportTitleBand Name="Title1" Width="718.2" Height="28.35"><TextObject Name="t1" Width="718.2" Height="28.35" Text="THÔNG TIN NHÂN VIÊN" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/></ReportTitleBand>
+    <ColumnHeaderBand Name="Head1" Top="32.35" Width="718.2" Height="18.9"><TextObject Name="h1" Left="0.0" Width="89.8" Height="18.9" Text="Mã NV" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h2" Left="89.8" Width="89.8" Height="18.9" Text="Họ tên" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h3" Left="179.6" Width="89.8" Height="18.9" Text="Bộ phận" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h4" Left="269.4" Width="89.8" Height="18.9" Text="Chức danh" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h5" Left="359.2" Width="89.8" Height="18.9" Text="Ngày sinh" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h6" Left="449.0" Width="89.8" Height="18.9" Text="CMND/CCCD" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h7" Left="538.8" Width="89.8" Height="18.9" Text="Ngày vào" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h8" Left="628.6" Width="89.8" Height="18.9" Text="Số hợp đồng" Font="Tahoma, 8pt, style=Bold"/></ColumnHeaderBand>
+    <DataBand Name="Data1" Top="55.25" Width="718.2" Height="18.9" DataSource="DT1"><TextObject Name="d1" Left="0.0" Width="89.8" Height="18.9" Text="[DT1.EmpID]"/><TextObject Name="d2" Left="89.8" Width="89.8" Height="18.9" Text="[DT1.EmpName]"/><TextObject Name="d3" Left="179.6" Width="89.8" Height="18.9" Text="[DT1.DepartName]"/><TextObject Name="d4" Left="269.4" Width="89.8" Height="18.9" Text="[DT1.JobTitleName1]"/><TextObject Name="d5" Left="359.2" Width="89.8" Height="18.9" Text="[DT1.BirthDay]"/><TextObject Name="d6" Left="449.0" Width="89.8" Height="18.9" Text="[DT1.IDCard]"/><TextObject Name="d7" Left="538.8" Width="89.8" Height="18.9" Text="[DT1.EnterDate]"/><TextObject Name="d8" Left="628.6" Width="89.8" Height="18.9" Text="[DT1.ContractNo]"/></DataBand>
+  </ReportPage>
+</Report>', 1),
+('FRHRE201', 'HRE2', N'Thẻ nhân viên', 'HRE2', N'THẺ NHÂN VIÊN', 'HRE2', 'HR', 'HRE2.frx', N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="HRE2">
+  <Dictionary><TableDataSource Name="DT1" ReferenceName="Data.DT1" Enabled="true"/></Dictionary>
+  <ReportPage Name="Page1">
+    <ReportTitleBand Name="Title1" Width="718.2" Height="28.35"><TextObject Name="t1" Width="718.2" Height="28.35" Text="THẺ NHÂN VIÊN" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/></ReportTitleBand>
+    <ColumnHeaderBand Name="Head1" Top="32.35" Width="718.2" Height="18.9"><TextObject Name="h1" Left="0.0" Width="119.7" Height="18.9" Text="Mã NV" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h2" Left="119.7" Width="119.7" Height="18.9" Text="Họ tên" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h3" Left="239.4" Width="119.7" Height="18.9" Text="Bộ phận" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h4" Left="359.1" Width="119.7" Height="18.9" Text="Chức danh" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h5" Left="478.8" Width="119.7" Height="18.9" Text="Ngày sinh" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h6" Left="598.5" Width="119.7" Height="18.9" Text="Ngày vào" Font="Tahoma, 8pt, style=Bold"/></ColumnHeaderBand>
+    <DataBand Name="Data1" Top="55.25" Width="718.2" Height="18.9" DataSource="DT1"><TextObject Name="d1" Left="0.0" Width="119.7" Height="18.9" Text="[DT1.EmpID]"/><TextObject Name="d2" Left="119.7" Width="119.7" Height="18.9" Text="[DT1.EmpName]"/><TextObject Name="d3" Left="239.4" Width="119.7" Height="18.9" Text="[DT1.DepartName]"/><TextObject Name="d4" Left="359.1" Width="119.7" Height="18.9" Text="[DT1.JobTitleName1]"/><TextObject Name="d5" Left="478.8" Width="119.7" Height="18.9" Text="[DT1.BirthDay]"/><TextObject Name="d6" Left="598.5" Width="119.7" Height="18.9" Text="[DT1.EnterDate]"/></DataBand>
+  </ReportPage>
+</Report>', 1),
+('FRHRM01', 'HRM', N'Nhân viên thai sản', 'HRM', N'NHÂN VIÊN THAI SẢN', 'HRM', 'HR', 'HRM.frx', N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="HRM">
+  <Dictionary><TableDataSource Name="DT1" ReferenceName="Data.DT1" Enabled="true"/></Dictionary>
+  <ReportPage Name="Page1">
+    <ReportTitleBand Name="Title1" Width="718.2" Height="28.35"><TextObject Name="t1" Width="718.2" Height="28.35" Text="NHÂN VIÊN THAI SẢN" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/></ReportTitleBand>
+    <PageHeaderBand Name="Header1" Top="32.35" Width="718.2" Height="75.6"><TextObject Name="p1" Top="0.0" Width="718.2" Height="18.9" Text="Nhân viên: [DT1.EmpID]"/><TextObject Name="p2" Top="18.9" Width="718.2" Height="18.9" Text="Họ tên: [DT1.EmpName]"/><TextObject Name="p3" Top="37.8" Width="718.2" Height="18.9" Text="Ngày dự sinh: [DT1.FetusDate]"/><TextObject Name="p4" Top="56.7" Width="718.2" Height="18.9" Text="Diễn giải: [DT1.Memo1]"/></PageHeaderBand>
+    <ColumnHeaderBand Name="Head1" Top="111.95" Width="718.2" Height="18.9"><TextObject Name="h1" Left="0.0" Width="179.6" Height="18.9" Text="Mã chế độ" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h2" Left="179.6" Width="179.6" Height="18.9" Text="Chế độ" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h3" Left="359.2" Width="179.6" Height="18.9" Text="Ngày nhắc" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h4" Left="538.8" Width="179.6" Height="18.9" Text="Ghi chú" Font="Tahoma, 8pt, style=Bold"/></ColumnHeaderBand>
+    <DataBand Name="Data1" Top="134.85" Width="718.2" Height="18.9" DataSource="DT1"><TextObject Name="d1" Left="0.0" Width="179.6" Height="18.9" Text="[DT1.MaternityID]"/><TextObject Name="d2" Left="179.6" Width="179.6" Height="18.9" Text="[DT1.MaternityName1]"/><TextObject Name="d3" Left="359.2" Width="179.6" Height="18.9" Text="[DT1.AlertDate]"/><TextObject Name="d4" Left="538.8" Width="179.6" Height="18.9" Text="[DT1.Remark]"/></DataBand>
+  </ReportPage>
+</Report>', 1),
+('FRHRFL01', 'HRFL', N'Danh mục suất ăn', 'HRFL', N'DANH MỤC SUẤT ĂN', 'HRFL', 'HR', 'HRFL.frx', N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="HRFL">
+  <Dictionary><TableDataSource Name="DT1" ReferenceName="Data.DT1" Enabled="true"/></Dictionary>
+  <ReportPage Name="Page1">
+    <ReportTitleBand Name="Title1" Width="718.2" Height="28.35"><TextObject Name="t1" Width="718.2" Height="28.35" Text="DANH MỤC SUẤT ĂN" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/></ReportTitleBand>
+    <ColumnHeaderBand Name="Head1" Top="32.35" Width="718.2" Height="18.9"><TextObject Name="h1" Left="0.0" Width="143.6" Height="18.9" Text="Mã suất ăn" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h2" Left="143.6" Width="143.6" Height="18.9" Text="Tên suất ăn" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h3" Left="287.2" Width="143.6" Height="18.9" Text="Đơn giá" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h4" Left="430.8" Width="143.6" Height="18.9" Text="Khách" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h5" Left="574.4" Width="143.6" Height="18.9" Text="Khóa" Font="Tahoma, 8pt, style=Bold"/></ColumnHeaderBand>
+    <DataBand Name="Data1" Top="55.25" Width="718.2" Height="18.9" DataSource="DT1"><TextObject Name="d1" Left="0.0" Width="143.6" Height="18.9" Text="[DT1.FoodsID]"/><TextObject Name="d2" Left="143.6" Width="143.6" Height="18.9" Text="[DT1.FoodsName]"/><TextObject Name="d3" Left="287.2" Width="143.6" Height="18.9" Text="[DT1.Price]" HorzAlign="Right"/><TextObject Name="d4" Left="430.8" Width="143.6" Height="18.9" Text="[DT1.IsGuest]"/><TextObject Name="d5" Left="574.4" Width="143.6" Height="18.9" Text="[DT1.IsLocked]"/></DataBand>
+  </ReportPage>
+</Report>', 1),
+('FRHRFU01', 'HRFU', N'Suất ăn nhân viên', 'HRFU', N'SUẤT ĂN NHÂN VIÊN', 'HRFU', 'HR', 'HRFU.frx', N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="HRFU">
+  <Dictionary><TableDataSource Name="DT1" ReferenceName="Data.DT1" Enabled="true"/></Dictionary>
+  <ReportPage Name="Page1">
+    <ReportTitleBand Name="Title1" Width="718.2" Height="28.35"><TextObject Name="t1" Width="718.2" Height="28.35" Text="SUẤT ĂN NHÂN VIÊN" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/></ReportTitleBand>
+    <PageHeaderBand Name="Header1" Top="32.35" Width="718.2" Height="56.7"><TextObject Name="p1" Top="0.0" Width="718.2" Height="18.9" Text="Bộ phận: [DT1.DepartName]"/><TextObject Name="p2" Top="18.9" Width="718.2" Height="18.9" Text="Kỳ: [DT1.PeriodID]"/><TextObject Name="p3" Top="37.8" Width="718.2" Height="18.9" Text="Diễn giải: [DT1.Memo1]"/></PageHeaderBand>
+    <ColumnHeaderBand Name="Head1" Top="93.05" Width="718.2" Height="18.9"><TextObject Name="h1" Left="0.0" Width="119.7" Height="18.9" Text="Mã NV" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h2" Left="119.7" Width="119.7" Height="18.9" Text="Họ tên" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h3" Left="239.4" Width="119.7" Height="18.9" Text="Suất ăn" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h4" Left="359.1" Width="119.7" Height="18.9" Text="Ngày" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h5" Left="478.8" Width="119.7" Height="18.9" Text="Số lượng" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h6" Left="598.5" Width="119.7" Height="18.9" Text="Thành tiền" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/></ColumnHeaderBand>
+    <DataBand Name="Data1" Top="115.95" Width="718.2" Height="18.9" DataSource="DT1"><TextObject Name="d1" Left="0.0" Width="119.7" Height="18.9" Text="[DT1.EmpID]"/><TextObject Name="d2" Left="119.7" Width="119.7" Height="18.9" Text="[DT1.EmpName]"/><TextObject Name="d3" Left="239.4" Width="119.7" Height="18.9" Text="[DT1.FoodsName]"/><TextObject Name="d4" Left="359.1" Width="119.7" Height="18.9" Text="[DT1.WorkDate]"/><TextObject Name="d5" Left="478.8" Width="119.7" Height="18.9" Text="[DT1.Quantity]" HorzAlign="Right"/><TextObject Name="d6" Left="598.5" Width="119.7" Height="18.9" Text="[DT1.Amount]" HorzAlign="Right"/></DataBand>
+  </ReportPage>
+</Report>', 1);
+INSERT INTO FR_tblFastReportSQL (MRowID, DataID, SQLQuery, IsPivot) VALUES
+('FRHRE101', 'DT1', 'SELECT * FROM [z@OutputName_HR_prtEmpList]', 1),
+('FRHRE201', 'DT1', 'SELECT * FROM [z@OutputName_HR_prtEmpCard] ORDER BY EmpID', 1),
+('FRHRM01', 'DT1', 'SELECT * FROM [z@OutputName_HR_prtMaternity] ORDER BY AlertDate', 1),
+('FRHRFL01', 'DT1', 'SELECT * FROM HR_tblFoodsList ORDER BY FoodsID', 1),
+('FRHRFU01', 'DT1', 'SELECT * FROM [z@OutputName_HR_prtFoods] ORDER BY EmpID, WorkDate', 1);
