@@ -166,7 +166,7 @@ Public Class HATests
     End Sub
 
     ' HAP: the branch's employees come in, each gets the period's net pay (none: 0), and the saved batch comes back on
-    ' reopening with its lines and total, prints, and is deleted with its lines.
+    ' reopening with its lines and total, prints them under its bank (HAP's template), and is deleted with its lines.
     <Fact>
     Public Sub Payment_TakesNetPayOfTheBranchsEmployeesSavesReopensPrintsAndDeletes()
         Staff()
@@ -184,7 +184,11 @@ Public Class HATests
         Application.DoEvents()
         Assert.Equal("HAT1=5000000 HAT2=7000000 HAT3=0", Amounts(Session.Find(Of GridView)(reopened, "dgvDetail")))
         Session.Press(reopened, "btnPrint")
-        Assert.Equal(CLng(Scalar("SELECT COUNT(*) FROM HA_tblPaymentDetail")), CLng(Scalar("SELECT COUNT(*) FROM `z" & JS_OutputName & "_HA_prtPayment` WHERE BankID = 'HATB'")))
+        Dim preview = reopened.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Last()
+        Dim printed = String.Join(" ", Session.Printed(preview))
+        preview.Close()
+        Assert.Contains("Tài khoản ngân hàng: Ngân hàng thử", printed)
+        Assert.Matches("HAT2 Nhân viên 2 7,?000,?000", printed)
         Using Session.Answer(DialogResult.Yes)
             Session.Press(reopened, "btnDel")
         End Using

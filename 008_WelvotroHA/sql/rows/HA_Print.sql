@@ -315,3 +315,17 @@ INSERT INTO FR_tblFastReport (MRowID, ReportID, ReportName1, ReportName2, Report
 INSERT INTO FR_tblFastReportSQL (MRowID, DataID, SQLQuery, IsPivot) VALUES
 ('FRHA73201', 'DT1', 'SELECT * FROM [z@OutputName_HS_tmpPayment2] ORDER BY DepartID, EmpID', 1),
 ('FRHA74201', 'DT1', 'SELECT * FROM [z@OutputName_HS_tmpPayment2] ORDER BY DepartID, EmpID', 1);
+-- HAP's Print: the payment batch (period, branch, bank, memo above) with its lines, from the table HA_prtPayment writes.
+INSERT INTO FR_tblFastReport (MRowID, ReportID, ReportName1, ReportName2, ReportTitle1, ReportTitle2, FolderName, FileName, FileSource, iRow) VALUES
+('FRHAP01', 'HAP', N'Phiếu thanh toán lương', 'HAP', N'PHIẾU THANH TOÁN LƯƠNG', 'HAP', 'HA', 'HAP.frx', N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="HAP">
+  <Dictionary><TableDataSource Name="DT1" ReferenceName="Data.DT1" Enabled="true"/></Dictionary>
+  <ReportPage Name="Page1">
+    <ReportTitleBand Name="Title1" Width="718.2" Height="28.35"><TextObject Name="t1" Width="718.2" Height="28.35" Text="PHIẾU THANH TOÁN LƯƠNG" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/></ReportTitleBand>
+    <PageHeaderBand Name="Header1" Top="32.35" Width="718.2" Height="37.8"><TextObject Name="p1" Width="359.1" Height="18.9" Text="Kỳ lương: [DT1.PeriodID]"/><TextObject Name="p2" Left="359.1" Width="359.1" Height="18.9" Text="Đơn vị: [DT1.BranchID]"/><TextObject Name="p3" Top="18.9" Width="359.1" Height="18.9" Text="Tài khoản ngân hàng: [DT1.BankName]"/><TextObject Name="p4" Left="359.1" Top="18.9" Width="359.1" Height="18.9" Text="Diễn giải: [DT1.Memo1]"/></PageHeaderBand>
+    <ColumnHeaderBand Name="Head1" Top="74.15" Width="718.2" Height="18.9"><TextObject Name="h1" Left="0.0" Width="119.7" Height="18.9" Text="Mã NV" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h2" Left="119.7" Width="119.7" Height="18.9" Text="Họ tên" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h3" Left="239.4" Width="119.7" Height="18.9" Text="Số tiền" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h4" Left="359.1" Width="119.7" Height="18.9" Text="Phí ngân hàng" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h5" Left="478.8" Width="119.7" Height="18.9" Text="Ngân hàng" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h6" Left="598.5" Width="119.7" Height="18.9" Text="Ghi chú" Font="Tahoma, 8pt, style=Bold"/></ColumnHeaderBand>
+    <DataBand Name="Data1" Top="97.05" Width="718.2" Height="18.9" DataSource="DT1"><TextObject Name="d1" Left="0.0" Width="119.7" Height="18.9" Text="[DT1.EmpID]"/><TextObject Name="d2" Left="119.7" Width="119.7" Height="18.9" Text="[DT1.EmpName]"/><TextObject Name="d3" Left="239.4" Width="119.7" Height="18.9" Text="[DT1.PayAmt]" HorzAlign="Right"/><TextObject Name="d4" Left="359.1" Width="119.7" Height="18.9" Text="[DT1.BankFee]" HorzAlign="Right"/><TextObject Name="d5" Left="478.8" Width="119.7" Height="18.9" Text="[DT1.BankObjName]"/><TextObject Name="d6" Left="598.5" Width="119.7" Height="18.9" Text="[DT1.Remark]"/></DataBand>
+  </ReportPage>
+</Report>', 1);
+INSERT INTO FR_tblFastReportSQL (MRowID, DataID, SQLQuery, IsPivot) VALUES
+('FRHAP01', 'DT1', 'SELECT * FROM [z@OutputName_HA_prtPayment] ORDER BY EmpID', 1);
