@@ -367,4 +367,33 @@ Public Class HSTests
         Assert.Contains(lines, Function(l) l.Split(" "c).Contains(emp))
         Assert.Contains(lines, Function(l) l.Split(" "c).Contains(amount))
     End Sub
+
+    ' The documents' prints: an allowance batch (HSA, HSG: HST2's 250,000), a pay slip (HSP: HST1's 3,000,000), a bonus sheet (HSB:
+    ' HST1's 1,000,000) and a loan slip (HSL: HST1's 2,000,000), each printed from its screen on the document in hand into the preview.
+    <Theory>
+    <InlineData("HSA", "HST2", 250000)>
+    <InlineData("HSG", "HST2", 250000)>
+    <InlineData("HSP", "HST1", 3000000)>
+    <InlineData("HSB", "HST1", 1000000)>
+    <InlineData("HSL", "HST1", 2000000)>
+    Public Sub Documents_PrintTheirLines(code As String, emp As String, amount As Integer)
+        Staff()
+        Dim p = "'" & JS_PeriodID & "'"
+        Exec("INSERT INTO HS_tblAllowance (MRowID, BranchID, PeriodID, AllowanceID, MenuID) VALUES ('HSTA', 'CN01', " & p & ", 'HSTK', '" & code & "')")
+        Exec("INSERT INTO HS_tblAllowanceDetail (MRowID, EmpRowID, Amount) VALUES ('HSTA', 'HST2', 250000)")
+        Exec("INSERT INTO HS_tblPayment (MRowID, BranchID, PeriodID) VALUES ('HSTP', 'CN01', " & p & ")")
+        Exec("INSERT INTO HS_tblPaymentDetail (MRowID, EmpRowID, Amount) VALUES ('HSTP', 'HST1', 3000000)")
+        Exec("INSERT INTO HS_tblBonusYear (MRowID, BranchID, YearID, BonusRate) VALUES ('HSTB', 'CN01', '" & JS_CurrentDate.Year & "', 100)")
+        Exec("INSERT INTO HS_tblBonusYearDetail (MRowID, EmpRowID, SalaryAmt, BonusAmt) VALUES ('HSTB', 'HST1', 12000000, 1000000)")
+        Exec("INSERT INTO HS_tblLoan (MRowID, BranchID, PeriodID) VALUES ('HSTL', 'CN01', " & p & ")")
+        Exec("INSERT INTO HS_tblLoanDetail (MRowID, EmpRowID, LoanAmt, PayAmt) VALUES ('HSTL', 'HST1', 2000000, 200000)")
+        Dim screen = Session.Open(code)
+        Session.Press(screen, "btnPrint")
+        Dim preview = screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Last()
+        Dim lines = Session.Printed(preview)
+        preview.Close()
+        Dim d As Decimal
+        Assert.Contains(lines, Function(l) l.Split(" "c).Contains(emp) AndAlso
+                            l.Split(" "c).Any(Function(t) Decimal.TryParse(t.Replace(",", ""), Globalization.NumberStyles.Number, Globalization.CultureInfo.InvariantCulture, d) AndAlso d = amount))
+    End Sub
 End Class

@@ -282,3 +282,60 @@ SELECT CONCAT('FR', o.c, o.t, o.m, '01'), 'DT1', CONCAT('SELECT EmpID, EmpName, 
                CONCAT('PayAmtT', ELT(t.t, '2', '1', ''))) AS a
           FROM (SELECT 'HS37' AS c UNION ALL SELECT 'HS42') c CROSS JOIN (SELECT 1 AS t UNION ALL SELECT 2 UNION ALL SELECT 3) t
          CROSS JOIN (SELECT 1 AS m UNION ALL SELECT 2 UNION ALL SELECT 3) m) o;
+
+-- The screens' prints (ReportID = menu code, MRowID 'FR<code>01'): the documents over the tables their print procedures write
+-- (HS_prtAllowance for HSA and HSG, HS_prtPayment, HS_prtBonusYear, HS_prtLoan), the document's header fields above its lines.
+-- Written through a helper that is dropped again: Head and Cols list 'Field:Caption' or 'Field:Caption:R' (right-aligned).
+DELIMITER //
+CREATE FUNCTION HS_fnPrintBand(Cols TEXT, Kind VARCHAR(20), Top DECIMAL(8, 2)) RETURNS TEXT DETERMINISTIC
+BEGIN
+    DECLARE i INT DEFAULT 1;
+    DECLARE n INT DEFAULT 1 + LENGTH(Cols) - LENGTH(REPLACE(Cols, ',', ''));
+    DECLARE w DECIMAL(6, 1) DEFAULT ROUND(718.2 / n, 1);
+    DECLARE tok, fld, cap, al, heads, datas TEXT DEFAULT '';
+    WHILE i <= n DO
+        SET tok = TRIM(SUBSTRING_INDEX(SUBSTRING_INDEX(Cols, ',', i), ',', -1));
+        SET fld = SUBSTRING_INDEX(tok, ':', 1);
+        SET cap = SUBSTRING_INDEX(SUBSTRING_INDEX(tok, ':', 2), ':', -1);
+        SET al = IF(LENGTH(tok) - LENGTH(REPLACE(tok, ':', '')) = 2, ' HorzAlign="Right"', '');
+        SET heads = CONCAT(heads, '<TextObject Name="', LEFT(Kind, 1), 'h', i, '" Left="', (i - 1) * w, '" Width="', w, '" Height="18.9" Text="', cap,
+                           IF(Kind = 'PageHeaderBand', CONCAT(': [DT1.', fld, ']"'), CONCAT('"', al, ' Font="Tahoma, 8pt, style=Bold"')), '/>');
+        SET datas = CONCAT(datas, '<TextObject Name="d', i, '" Left="', (i - 1) * w, '" Width="', w, '" Height="18.9" Text="[DT1.', fld, ']"', al, '/>');
+        SET i = i + 1;
+    END WHILE;
+    IF Kind = 'PageHeaderBand' THEN
+        RETURN CONCAT('    <PageHeaderBand Name="PageHead1" Top="', Top, '" Width="718.2" Height="18.9">', heads, '</PageHeaderBand>\n');
+    END IF;
+    RETURN CONCAT('    <ColumnHeaderBand Name="Head1" Top="', Top, '" Width="718.2" Height="18.9">', heads, '</ColumnHeaderBand>\n',
+        '    <DataBand Name="Data1" Top="', Top + 22.9, '" Width="718.2" Height="18.9" DataSource="DT1">', datas, '</DataBand>\n');
+END //
+CREATE PROCEDURE HS_spPrintRow(IN ReportID VARCHAR(20), IN Title VARCHAR(250), IN Head TEXT, IN SQLQuery TEXT, IN Cols TEXT)
+BEGIN
+    INSERT INTO FR_tblFastReport (MRowID, ReportID, ReportName1, ReportName2, ReportTitle1, ReportTitle2, FolderName, FileName, FileSource, iRow)
+    VALUES (CONCAT('FR', ReportID, '01'), ReportID, Title, ReportID, UPPER(Title), ReportID, 'HS', CONCAT(ReportID, '.frx'), CONCAT(
+        '<?xml version="1.0" encoding="utf-8"?>\n<Report ReportInfo.Name="', ReportID, '">\n',
+        '  <Dictionary><TableDataSource Name="DT1" ReferenceName="Data.DT1" Enabled="true"/></Dictionary>\n  <ReportPage Name="Page1">\n',
+        '    <ReportTitleBand Name="Title1" Width="718.2" Height="28.35"><TextObject Name="t1" Width="718.2" Height="28.35" Text="', UPPER(Title),
+        '" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/></ReportTitleBand>\n',
+        HS_fnPrintBand(Head, 'PageHeaderBand', 32.35), HS_fnPrintBand(Cols, 'ColumnHeaderBand', 55.25), '  </ReportPage>\n</Report>'), 1);
+    INSERT INTO FR_tblFastReportSQL (MRowID, DataID, SQLQuery, IsPivot) VALUES (CONCAT('FR', ReportID, '01'), 'DT1', SQLQuery, 1);
+END //
+DELIMITER ;
+
+SET @Allowance = 'EmpID:Mã NV,EmpName:Họ tên,Amount:Số tiền:R,Remark1:Ghi chú 1,Remark2:Ghi chú 2';
+CALL HS_spPrintRow('HSA', N'Phụ cấp - biệt lệ', 'PeriodID:Kỳ,AllowanceID:Mã phụ cấp,AllowanceName1:Tên phụ cấp,Memo1:Diễn giải',
+    'SELECT * FROM [z@OutputName_HS_prtAllowance] ORDER BY MRowID, EmpID', @Allowance);
+CALL HS_spPrintRow('HSG', N'Phụ cấp - biệt lệ', 'PeriodID:Kỳ,AllowanceID:Mã phụ cấp,AllowanceName1:Tên phụ cấp,Memo1:Diễn giải',
+    'SELECT * FROM [z@OutputName_HS_prtAllowance] ORDER BY MRowID, EmpID', @Allowance);
+CALL HS_spPrintRow('HSP', N'Phiếu thanh toán lương', 'PeriodID:Kỳ,DepartID:Bộ phận,BankObjID:Ngân hàng,Memo1:Diễn giải',
+    'SELECT * FROM [z@OutputName_HS_prtPayment] ORDER BY MRowID, EmpID',
+    'EmpID:Mã NV,EmpName:Họ tên,WorkDay1:Ngày công:R,WorkDay2:Công thưởng:R,Amount:Số tiền:R,BankFee:Phí ngân hàng:R,LineBankObjID:Ngân hàng,Remark:Ghi chú');
+CALL HS_spPrintRow('HSB', N'Thưởng cuối năm', 'YearID:Năm,DepartID:Bộ phận,BonusRate:Tỷ lệ thưởng %,Memo1:Diễn giải',
+    'SELECT * FROM [z@OutputName_HS_prtBonusYear] ORDER BY MRowID, EmpID',
+    'EmpID:Mã NV,EmpName:Họ tên,SalaryAmt:Tổng lương:R,SalaryAVG:Lương bình quân:R,BonusAmt:Tiền thưởng:R');
+CALL HS_spPrintRow('HSL', N'Nhân viên vay, tạm ứng', 'PeriodID:Kỳ,DepartID:Bộ phận,Memo1:Diễn giải',
+    'SELECT * FROM [z@OutputName_HS_prtLoan] ORDER BY MRowID, EmpID',
+    'EmpID:Mã NV,EmpName:Họ tên,LoanAmt:Số tiền vay:R,PayAmt:Số tiền trả:R,PeriodID1:Trả từ kỳ,Remark:Ghi chú');
+
+DROP PROCEDURE HS_spPrintRow;
+DROP FUNCTION HS_fnPrintBand;
