@@ -93,6 +93,67 @@ Public Class EVTests
         Assert.Contains("""No"":1", IO.File.ReadAllText(Folder & "/inv.json"))
     End Sub
 
+    ' A sales note entered on its screen (3 m at 45,000 and 5 rolls at 12,000, VAT 10%), its e-invoice issued from the note's
+    ' button: the service receives the note's items with their units, quantities, prices and VAT, and the totals from them.
+    <Fact>
+    Public Sub Hilo_SalesNoteEnteredOnItsScreenSendsItsItemsAndTotal()
+        Account("HILO", "secret")
+        Exec("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, IsCustomer, IsEmployee, OrglID) VALUES ('EVK1', 'Khách hóa đơn', 1, 0, 'VND'), ('EVN1', 'Nhân viên', 0, 1, 'VND')")
+        Exec("INSERT IGNORE INTO CL_tblPaymentList (PaymentID, PaymentName1) VALUES ('EVT', 'Tiền mặt')")
+        Exec("INSERT IGNORE INTO CL_tblStoreList (StoreID, StoreName1, BranchID) VALUES ('EVS', 'Kho', '" & JS_BranchID & "')")
+        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('131EV', 'Phải thu', 3), ('3331EV', 'Thuế', 4), ('511EV', 'Doanh thu', 6), " &
+             "('521EV', 'Chiết khấu', 0), ('156EV', 'Hàng', 5), ('632EV', 'Giá vốn', 7), ('641EV', 'Chi phí', 7)")
+        Exec("INSERT IGNORE INTO CL_tblVatList (VatID, VatName1, VatPer, IsOutput) VALUES ('EV10', 'Thuế 10%', 10, 1)")
+        Exec("INSERT IGNORE INTO CL_tblItemUM (UMID, UMName1) VALUES ('EVM', 'Mét'), ('EVC', 'Cuộn')")
+        Exec("REPLACE INTO CL_tblItemList (ItemID, ItemName1, UMID, UMID1, Factor, Factor1, iItem, VatID2, StoreID, IvmAcctID, CostAcctID, SaleAcctID) VALUES " &
+             "('EVI1', 'Vải thử', 'EVM', 'EVM', 1, 1, 1, 'EV10', 'EVS', '156EV', '632EV', '511EV'), ('EVI2', 'Chỉ thử', 'EVC', 'EVC', 1, 1, 1, 'EV10', 'EVS', '156EV', '632EV', '511EV')")
+        JS_dtObject = Nothing : JS_dtItem = Nothing : JS_dtAcct = Nothing : JS_dtVat = Nothing : JS_dtUnit = Nothing : JS_dtStore = Nothing
+        Dim screen = Session.Open("SI")
+        Session.Press(screen, "btnAdd")
+        For Each box In {"slkObjectID", "slkDebtObjID"}
+            Session.Enter(screen, box, "EVK1")
+        Next
+        Session.Enter(screen, "txtMemo1", "EV bán hàng " & Seri)
+        Session.Enter(screen, "cmbDebtAcctID", "131EV")
+        Session.Enter(screen, "cmbVatAcctID", "3331EV")
+        Session.Enter(screen, "cmbCostAcctID", "641EV")
+        Session.Enter(screen, "slkStaffID", "EVN1")
+        Session.Enter(screen, "cmbPaymentID", "EVT")
+        Dim view = Session.Find(Of GridView)(screen, "dgvItem")
+        view.GetType().GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(view, {EventArgs.Empty})
+        For Each line In {({"EVI1", 3D, 45000D}), ({"EVI2", 5D, 12000D})}
+            Dim row = view.RowCount - 1
+            view.SetRowCellValue(row, "ItemID", line(0))
+            view.SetRowCellValue(row, "QtyUM", line(1))
+            view.SetRowCellValue(row, "UnitUM", line(2))
+            Session.Find(Of GridView)(screen, "dgvAcct").SetRowCellValue(row, "DisAcctID", "521EV")
+        Next
+        Using Session.Answer(DialogResult.Cancel)
+            Session.Press(screen, "btnSave")
+        End Using
+        Dim note = Rows("SELECT MRowID FROM GA_tblEntry WHERE Memo1 = 'EV bán hàng " & Seri & "'").Single()
+        Dim setup = JS_Common.JS_SetupAP, used = setup.iInvVatE
+        setup.iInvVatE = 2
+        Try
+            Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabDetail")
+            tabs.GetType().GetMethod("RaiseHeaderButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic).Invoke(tabs, {tabs.CustomHeaderButtons(0)})
+            OnDialog(Sub(f)
+                         Session.Enter(f, "optPrint", "EV3")
+                         Using Session.Answer(DialogResult.OK)
+                             Session.Press(f, "btnPrint")
+                         End Using
+                     End Sub, Sub() Session.Press(screen, "btnInvE"))
+        Finally
+            setup.iInvVatE = used
+        End Try
+        Assert.Equal({"1|1"}, Rows("SELECT CONCAT(InvStatus, '|', InvNo) FROM EV_tblInvoice WHERE GAMRowID = '" & note & "'"))
+        Dim sent = System.Xml.Linq.XElement.Parse(CStr(Newtonsoft.Json.Linq.JObject.Parse(IO.File.ReadAllText(Folder & "/inv.json")).First.First("XmlData")))
+        Dim products = sent.Descendants("Product").Select(Function(p) String.Join("|", {"ItemName", "UnitName", "Quantity", "Price", "Amount", "VatAmt"}.Select(Function(c) CStr(p.Element(c)).TrimEnd("0"c).TrimEnd("."c))))
+        Assert.Equal({"Vải thử|Mét|3|45000|135000|13500", "Chỉ thử|Cuộn|5|12000|60000|6000"}, products)
+        Dim inv = sent.Descendants("Invoice").Single()
+        Assert.Equal({"195000", "19500", "214500"}, {"AmtBefVat", "VatAmt", "Amount"}.Select(Function(c) CDec(CStr(inv.Element(c))).ToString("0")))
+    End Sub
+
     <Fact>
     Public Sub Hilo_RefusedByTheServiceLeavesTheInvoiceUnissued()
         Account("HILO", "wrong")
@@ -281,8 +342,8 @@ Public Class EVTests
         Return Session.Find(Of DevExpress.XtraGrid.Views.BandedGrid.BandedGridView)(screen, "dgbGrid")
     End Function
 
-    ''' <summary>Opens EV99, a dialog, does the work on it and closes it.</summary>
-    Private Shared Sub OnDialog(work As Action(Of Form))
+    ''' <summary>Opens a dialog (EV99 unless open says otherwise), does the work on it and closes it.</summary>
+    Private Shared Sub OnDialog(work As Action(Of Form), Optional open As Action = Nothing)
         Dim failed As Exception = Nothing
         Dim timer As New Timer With {.Interval = 100}
         AddHandler timer.Tick, Sub()
@@ -297,8 +358,12 @@ Public Class EVTests
                                    f.DialogResult = DialogResult.Abort
                                End Sub
         timer.Start()
-        Call New Welvotro.frmMain().Show()
-        AP.AP_Menu.MenuMdi(New JS_MenuAllow With {.MenuID = "EV99"})
+        If open IsNot Nothing Then
+            open()
+        Else
+            Call New Welvotro.frmMain().Show()
+            AP.AP_Menu.MenuMdi(New JS_MenuAllow With {.MenuID = "EV99"})
+        End If
         timer.Dispose()
         If failed IsNot Nothing Then Throw failed
     End Sub

@@ -43,16 +43,41 @@ BEGIN
 END //
 
 -- Header (Fkey = EVMRowID, seller, buyer, totals) and lines of the voucher's invoice into the session tables
--- EV_tmpM / EV_tmpD. Lines are the voucher's credit lines without VAT code; VAT is its lines with one.
+-- EV_tmpM / EV_tmpD. A voucher with item lines (SM's notes SI/ST: SM_tblDeliveryItem; its invoices SV: SM_tblInvoiceItem over
+-- the notes' lines) lists its items (name, unit, quantity, price, amount less discount) with their VAT, in its currency;
+-- another lists its credit lines without VAT code, and its VAT is its lines with one.
 CREATE PROCEDURE EV_spInvoice_Data(IN GAMRowID VARCHAR(20), IN EVMRowID VARCHAR(20))
 BEGIN
+    DECLARE vItems BOOLEAN DEFAULT 0;
+    DECLARE vAmt, vVat DECIMAL(18,4) DEFAULT 0;
+    DECLARE vVatID VARCHAR(20) DEFAULT '';
+    SET vItems = EXISTS (SELECT 1 FROM SM_tblDeliveryItem n WHERE n.MRowID = GAMRowID AND n.ItemID <> '')
+              OR EXISTS (SELECT 1 FROM SM_tblInvoiceItem s WHERE s.MRowID = GAMRowID AND s.SessionID = '');
     DROP TEMPORARY TABLE IF EXISTS EV_tmpD;
     CREATE TEMPORARY TABLE EV_tmpD AS
-    SELECT d.iRow AS LineNo, d.Remark1 AS ItemName, d.Remark2 AS ItemName2, CAST(1 AS DECIMAL(18,4)) AS Quantity,
-           d.Credit AS Price, d.Credit AS Amount, d.AccountID
+    SELECT d.iRow AS LineNo, d.Remark1 AS ItemName, d.Remark2 AS ItemName2, CAST('' AS CHAR(250)) AS UnitName,
+           CAST(1 AS DECIMAL(18,4)) AS Quantity, d.Credit AS Price, d.Credit AS Amount, CAST(0 AS DECIMAL(18,4)) AS DisAmt,
+           CAST('' AS CHAR(20)) AS VatID, CAST(0 AS DECIMAL(18,4)) AS VatRate, CAST(0 AS DECIMAL(18,4)) AS VatAmt, d.AccountID
       FROM GA_tblEntryDetail d
-     WHERE d.MRowID = GAMRowID AND d.SessionID = '' AND d.Credit <> 0 AND d.VatID = ''
-     ORDER BY d.iRow, d.RowID;
+     WHERE NOT vItems AND d.MRowID = GAMRowID AND d.SessionID = '' AND d.Credit <> 0 AND d.VatID = ''
+    UNION ALL
+    SELECT n.iRow, IFNULL(i.ItemName1, n.ItemID), IFNULL(i.ItemName2, ''), IFNULL(NULLIF(u.UMName1, ''), n.UMID), n.QtyUM, n.UnitUM,
+           n.OrglAmt, n.OrglAmtDis, n.VatID, IFNULL(v.VatPer, 0), n.OrglAmtVat, n.SaleAcctID
+      FROM SM_tblDeliveryItem n
+      LEFT JOIN CL_tblItemList i ON i.ItemID = n.ItemID LEFT JOIN CL_tblItemUM u ON u.UMID = n.UMID LEFT JOIN CL_tblVatList v ON v.VatID = n.VatID
+     WHERE n.MRowID = GAMRowID AND n.ItemID <> ''
+    UNION ALL
+    SELECT n.iRow, IFNULL(i.ItemName1, n.ItemID), IFNULL(i.ItemName2, ''), IFNULL(NULLIF(u.UMName1, ''), n.UMID), n.QtyUM, s.UnitUM,
+           s.OrglAmt, s.OrglAmtDis, s.VatID, IFNULL(v.VatPer, 0), s.OrglAmtVat, s.SaleAcctID
+      FROM SM_tblInvoiceItem s JOIN SM_tblDeliveryItem n ON n.RowID = s.RowID
+      LEFT JOIN CL_tblItemList i ON i.ItemID = n.ItemID LEFT JOIN CL_tblItemUM u ON u.UMID = n.UMID LEFT JOIN CL_tblVatList v ON v.VatID = s.VatID
+     WHERE s.MRowID = GAMRowID AND s.SessionID = ''
+     ORDER BY 1;
+    SELECT IFNULL(SUM(t.Amount - t.DisAmt), 0), IFNULL(SUM(t.VatAmt), 0), IFNULL(MAX(t.VatID), '') INTO vAmt, vVat, vVatID FROM EV_tmpD t;
+    IF NOT vItems THEN
+        SELECT IFNULL(MAX(x.VatID), ''), IFNULL(SUM(x.Credit), 0) INTO vVatID, vVat
+          FROM GA_tblEntryDetail x WHERE x.MRowID = GAMRowID AND x.SessionID = '' AND x.VatID <> '';
+    END IF;
     DROP TEMPORARY TABLE IF EXISTS EV_tmpM;
     CREATE TEMPORARY TABLE EV_tmpM AS
     SELECT EVMRowID AS Fkey, e.MRowID AS GAMRowID, e.DocumentID, e.DocumentDate, e.BranchID, e.ObjectID,
@@ -64,17 +89,13 @@ BEGIN
            IFNULL(NULLIF(v.InvCode, ''), IFNULL(o.TaxCode, '')) AS BuyerTaxCode,
            IFNULL(v.InvBuyer, '') AS Buyer, IFNULL(v.InvMode, '') AS PayMethod, IFNULL(o.Email, '') AS BuyerEmail,
            e.OrglID AS CurrencyID, e.OrglRate AS ExRate, e.Memo1,
-           (SELECT IFNULL(SUM(t.Amount), 0) FROM EV_tmpD t) AS AmtBefVat,
-           (SELECT IFNULL(MAX(x.VatID), '') FROM GA_tblEntryDetail x WHERE x.MRowID = e.MRowID AND x.SessionID = '' AND x.VatID <> '') AS VatID,
-           (SELECT IFNULL(SUM(x.Credit), 0) FROM GA_tblEntryDetail x WHERE x.MRowID = e.MRowID AND x.SessionID = '' AND x.VatID <> '') AS VatAmt,
-           CAST(0 AS DECIMAL(18,4)) AS Amount
+           vAmt AS AmtBefVat, vVatID AS VatID, vVat AS VatAmt, vAmt + vVat AS Amount
       FROM GA_tblEntry e
       LEFT JOIN EV_tblInvoice i ON i.EVMRowID = EVMRowID
       LEFT JOIN AD_tblBranchList b ON b.BranchID = e.BranchID
       LEFT JOIN CL_tblObjectList o ON o.ObjectID = e.ObjectID
       LEFT JOIN GA_tblEntryDev v ON v.MRowID = e.MRowID AND v.SessionID = ''
      WHERE e.MRowID = GAMRowID;
-    UPDATE EV_tmpM m SET m.Amount = m.AmtBefVat + m.VatAmt;
 END //
 
 -- Makes (or reuses) the voucher's prepared invoice on distribution InvID and fills z<OutputName>_EV_tmpInvoiceM/D.

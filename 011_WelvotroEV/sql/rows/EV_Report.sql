@@ -158,14 +158,16 @@ INSERT INTO FR_tblFastReport (MRowID, ReportID, ReportName1, ReportName2, Report
     </ReportTitleBand>
     <ColumnHeaderBand Name="ColumnHeader1" Top="155.2" Width="1047.06" Height="18.9">
       <TextObject Name="txtHead1" Left="0" Width="50" Height="18.9" Text="STT" Font="Tahoma, 8pt, style=Bold"/>
-      <TextObject Name="txtHead2" Left="50" Width="368.2" Height="18.9" Text="Tên hàng hóa, dịch vụ" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead2" Left="50" Width="308.2" Height="18.9" Text="Tên hàng hóa, dịch vụ" Font="Tahoma, 8pt, style=Bold"/>
+      <TextObject Name="txtHead6" Left="358.2" Width="60" Height="18.9" Text="ĐVT" Font="Tahoma, 8pt, style=Bold"/>
       <TextObject Name="txtHead3" Left="418.2" Width="80" Height="18.9" Text="Số lượng" Font="Tahoma, 8pt, style=Bold"/>
       <TextObject Name="txtHead4" Left="498.2" Width="100" Height="18.9" Text="Đơn giá" Font="Tahoma, 8pt, style=Bold"/>
       <TextObject Name="txtHead5" Left="598.2" Width="120" Height="18.9" Text="Thành tiền" Font="Tahoma, 8pt, style=Bold"/>
     </ColumnHeaderBand>
     <DataBand Name="Data1" Top="178.1" Width="1047.06" Height="18.9" DataSource="DT2">
       <TextObject Name="txtData1" Left="0" Width="50" Height="18.9" Text="[DT2.LineNo]"/>
-      <TextObject Name="txtData2" Left="50" Width="368.2" Height="18.9" Text="[DT2.ItemName]"/>
+      <TextObject Name="txtData2" Left="50" Width="308.2" Height="18.9" Text="[DT2.ItemName]"/>
+      <TextObject Name="txtData6" Left="358.2" Width="60" Height="18.9" Text="[DT2.UnitName]"/>
       <TextObject Name="txtData3" Left="418.2" Width="80" Height="18.9" Text="[DT2.Quantity]"/>
       <TextObject Name="txtData4" Left="498.2" Width="100" Height="18.9" Text="[DT2.Price]"/>
       <TextObject Name="txtData5" Left="598.2" Width="120" Height="18.9" Text="[DT2.Amount]"/>
