@@ -531,4 +531,189 @@ Public Class GATests
         Assert.Equal({"TGI1 500", "TGI2 -500"}, Rows("SELECT CONCAT(d.AccountID, ' ', CAST(d.Debit - d.Credit AS SIGNED)) FROM GA_tblEntryDetail d " &
                                                    "JOIN GA_tblEntry e ON e.MRowID = d.MRowID WHERE e.SysID = 'TGI-1' ORDER BY d.iRow"))
     End Sub
+    ' ---- The module vouchers, entered on their screens, reach the ledger (GA_spEntry_Post) and their debts DM.
+    Private Const Obj = "TGAK", Item = "TGAI", Store = "TGAS"
+
+    ' The accounts, object (customer, vendor and staff), item, store, VAT rates, payment term and stock modes of the vouchers below;
+    ' the object's vouchers and debt documents removed.
+    Private Shared Sub Books()
+        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount, OrglID) VALUES ('131G', 'Phải thu GA', 3, ''), ('331G', 'Phải trả GA', 3, ''), " &
+             "('3331G', 'Thuế ra GA', 4, ''), ('1331G', 'Thuế vào GA', 4, ''), ('5111G', 'Doanh thu GA', 6, ''), ('632G', 'Giá vốn GA', 7, ''), ('1561G', 'Hàng GA', 5, ''), " &
+             "('641G', 'Chi phí bán GA', 7, ''), ('5211G', 'Chiết khấu GA', 6, ''), ('621G', 'Nguyên liệu GA', 7, ''), ('1111G', 'Tiền GA', 1, 'VND'), ('3388G', 'Thuế tạm GA', 4, ''), " &
+             "('3333G', 'Thuế nhập khẩu GA', 3, ''), ('33312G', 'Thuế GTGT nhập khẩu GA', 3, ''), ('3332G', 'Thuế TTĐB GA', 3, '')")
+        Exec("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, StaffID, IsCustomer, IsVendor, IsEmployee, PaymentID, OrglID) VALUES ('" & Obj & "', 'Đối tác GA', '" & Obj & "', 1, 1, 1, 'TGAT', 'VND')")
+        Exec("INSERT IGNORE INTO CL_tblPaymentList (PaymentID, PaymentName1) VALUES ('TGAT', 'Trả sau GA')")
+        Exec("INSERT IGNORE INTO CL_tblPRTypeList (PRTypeID, PRTypeName1, iPRType) VALUES ('TGAR', 'Thu GA', 1)")
+        Exec("INSERT IGNORE INTO CL_tblForgList (ForgID, ForgName, FixedRate) VALUES ('VND', 'Đồng', 1)")
+        Exec("INSERT IGNORE INTO CL_tblItemUM (UMID, UMName1) VALUES ('CAI', 'Cái')")
+        Exec("INSERT IGNORE INTO CL_tblStoreList (StoreID, StoreName1, BranchID, iStore) VALUES ('" & Store & "', 'Kho GA', '" & JS_BranchID & "', 1)")
+        Exec("INSERT IGNORE INTO CL_tblVatList (VatID, VatName1, VatPer, IsOutput) VALUES ('TGAR10', 'Thuế ra 10%', 10, 1), ('TGAV10', 'Thuế vào 10%', 10, 0)")
+        Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1, UMID, UMID1, Factor, Factor1, Factor3, iItem, StoreID, VatID2, IvmAcctID, CostAcctID, SaleAcctID) VALUES ('" &
+             Item & "', 'Hàng GA', 'CAI', 'CAI', 1, 1, 1, 1, '" & Store & "', 'TGAR10', '1561G', '632G', '5111G')")
+        Exec("INSERT IGNORE INTO CL_tblItemIEMode (IEModeID, IEModeName1, iIEMode, TransID, StoreID, OffAcctID) VALUES ('TGAII', 'Nhập GA', 1, 'II', '" & Store & "', '621G'), ('TGAIE', 'Xuất GA', 2, 'IE', '" & Store & "', '621G')")
+        For Each t In {"GA_tblEntryDetail", "GA_tblEntryDev", "SM_tblDeliveryItem", "SM_tblDelivery", "SM_tblInvoiceItem", "PM_tblReceiveItem", "PM_tblReceive", "IM_tblEntryItem", "IM_tblEntry", "CB_tblVoucher", "GA_tblEntry"}
+            Exec("DELETE FROM " & t & " WHERE MRowID IN (SELECT e.MRowID FROM (SELECT MRowID FROM GA_tblEntry WHERE ObjectID = '" & Obj & "' OR MRowID LIKE 'TGX%') e)")
+        Next
+        Exec("DELETE FROM DM_tblDebtList WHERE DebtObjID = '" & Obj & "'")
+        JS_dtAcct = Nothing : JS_dtObject = Nothing : JS_dtItem = Nothing : JS_dtStore = Nothing : JS_dtVat = Nothing : JS_dtOrgl = Nothing : JS_dtUnit = Nothing
+    End Sub
+
+    Private Shared Sub Save(screen As Form)
+        Using Session.Answer(DialogResult.Cancel)
+            Session.Press(screen, "btnSave")
+        End Using
+    End Sub
+
+    ' Today's rows of report code (GA11, GA12, DM16, DM36 ...) on the account, their fields as the grid shows them.
+    Private Shared Function Report(code As String, account As String, ParamArray fields As String()) As String()
+        Dim screen = Session.Open(code)
+        Session.Find(Of AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date1 = Today
+        Session.Find(Of AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date2 = Today
+        Dim accounts As Object = Session.Find(Of Control)(screen, "AP_AcctListed1")
+        accounts.Text = account
+        Session.Press(screen, "btnGrid")
+        Return Cells(Session.Find(Of GridView)(screen, "dgbGrid"), fields)
+    End Function
+
+    ' The lines on the account that GA12 lists for today: "kind account offset-account debit credit".
+    Private Shared Function Ledger(account As String) As String()
+        Return Report("GA12", account, "TransID", "AccountID", "OffAcctID", "BaseDeb", "BaseCrd")
+    End Function
+
+    ' Does work on the dialog T that open shows; one left open is cancelled.
+    Private Shared Sub OnDialog(Of T As Form)(work As Action(Of T), open As Action)
+        Dim failed As Exception = Nothing
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   Dim f = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible)
+                                   If f Is Nothing Then Return
+                                   timer.Stop()
+                                   Try
+                                       work(f)
+                                   Catch ex As Exception
+                                       failed = ex
+                                   End Try
+                                   If f.Visible AndAlso f.Modal AndAlso f.DialogResult = DialogResult.None Then f.DialogResult = DialogResult.Cancel
+                               End Sub
+        timer.Start()
+        open()
+        timer.Dispose()
+        If failed IsNot Nothing Then Throw failed
+    End Sub
+
+    <Fact>
+    Public Sub SalesNote_FromItsScreen_PostsItsSaleAndVatOnItsDebtThatAReceiptSettles()
+        Books()
+        Dim screen = Session.Open("SI")
+        Session.Press(screen, "btnAdd")
+        For Each box In {"slkObjectID", "slkDebtObjID", "slkStaffID"}
+            Session.Enter(screen, box, Obj)
+        Next
+        For Each v In {"txtMemo1=Bán GA", "cmbPaymentID=TGAT", "cmbDebtAcctID=131G", "cmbVatAcctID=3331G", "cmbCostAcctID=641G"}
+            Session.Enter(screen, v.Split("="c)(0), v.Split("="c)(1))
+        Next
+        Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
+        lines.GetType().GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic).Invoke(lines, {EventArgs.Empty})
+        lines.SetRowCellValue(0, "ItemID", Item)
+        Session.Find(Of GridView)(screen, "dgvAcct").SetRowCellValue(0, "DisAcctID", "5211G")
+        lines.SetRowCellValue(0, "QtyUM", 3D)
+        lines.SetRowCellValue(0, "UnitUM", 45000D)
+        Save(screen)
+        Assert.Equal({"SI 5111G 131G 0 135000"}, Ledger("5111G"))
+        Assert.Equal({"SI 131G 5111G 135000 0", "SI 131G 3331G 13500 0"}, Ledger("131G"))
+        ' Its debt is a document of its number that DM16 shows owed; a receipt taking it from CR's tools settles it.
+        Dim number = Session.Find(Of Control)(screen, "txtDocumentID").Text
+        Assert.Equal({number & " 148500"}, Report("DM16", "131G", "RefID", "BaseDebC"))
+        Dim receipt = Session.Open("CR")
+        Session.Press(receipt, "btnAdd")
+        For Each v In {"cmbObjectID=" & Obj, "cmbCashAcctID=1111G", "cmbPRTypeID=TGAR", "nudOrglAmt=148500"}
+            Session.Enter(receipt, v.Split("="c)(0), v.Split("="c)(1))
+        Next
+        Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(receipt, "tabDetail")
+        tabs.GetType().GetMethod("RaiseHeaderButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(tabs, {tabs.CustomHeaderButtons(0)})
+        OnDialog(Of AP_frmDebtBal)(Sub(f)
+                                       Dim list = Session.Find(Of JS_GridBand)(f, "dgvList")
+                                       list.CheckSelection.SelectRow(Enumerable.Range(0, list.RowCount).Single(Function(i) CStr(list.GetRowCellValue(i, "RefID")) = number), True)
+                                       Session.Press(f, "btnEdit")
+                                   End Sub, Sub() Session.Press(receipt, "btnDebt"))
+        Save(receipt)
+        Assert.Equal({number & " 0"}, Report("DM16", "131G", "RefID", "BaseDebC"))
+        Assert.Equal({"148500 148500"}, Report("GA11", "131G", "BaseDebB", "BaseCrdB"))
+    End Sub
+    <Fact>
+    Public Sub Receipt_FromItsScreen_PostsTheGoodsAndVatOnItsDebt()
+        Books()
+        Dim screen = Session.Open("PI")
+        Session.Press(screen, "btnAdd")
+        For Each box In {"slkObjectID", "slkDebtObjID", "slkStaffID"}
+            Session.Enter(screen, box, Obj)
+        Next
+        For Each v In {"txtMemo1=Mua GA", "cmbPaymentID=TGAT", "cmbDebtAcctID=331G", "cmbVatAcctID=1331G", "cmbTaxImpAcctID=3333G", "cmbVatImpAcctID=33312G", "cmbEcsAcctID=3332G"}
+            Session.Enter(screen, v.Split("="c)(0), v.Split("="c)(1))
+        Next
+        Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
+        If lines.RowCount = 0 Then GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(screen, {New KeyEventArgs(Keys.F8)})
+        For Each v In {("ItemID", CObj(Item)), ("StoreID", Store), ("UMID", "CAI"), ("VatID", "TGAV10"), ("IvmAcctID", "1561G"), ("QtyUM", 5D), ("CostUM", 20000D)}
+            lines.SetRowCellValue(0, v.Item1, v.Item2)
+        Next
+        Save(screen)
+        Assert.Equal({"PI 1561G 331G 100000 0"}, Ledger("1561G"))
+        Assert.Equal({"PI 331G 1561G 0 100000", "PI 331G 1331G 0 10000"}, Ledger("331G"))
+        Assert.Equal({Session.Find(Of Control)(screen, "txtDocumentID").Text & " 110000"}, Report("DM36", "331G", "RefID", "BaseCrdC"))
+    End Sub
+
+    <Fact>
+    Public Sub StockVouchers_FromTheirScreens_PostTheirCostAgainstTheirOffsetAccount()
+        Books()
+        For Each v In {("II", 10D, 50000D), ("IE", 4D, 20000D)}
+            Dim screen = Session.Open(v.Item1)
+            Session.Press(screen, "btnAdd")
+            Session.Enter(screen, "slkIEmodeID", "TGA" & v.Item1)
+            Session.Enter(screen, "slkObjectID", Obj)
+            Session.Enter(screen, "txtMemo1", "Kho GA")
+            GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(screen, {New KeyEventArgs(Keys.F8)})
+            Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
+            For Each c In {("ItemID", CObj(Item)), ("IvmAcctID", "1561G"), ("QtyUM1", v.Item2), ("CostAmt", v.Item3)}
+                lines.SetRowCellValue(0, c.Item1, c.Item2)
+            Next
+            Save(screen)
+        Next
+        Assert.Equal({"IE 621G 1561G 20000 0", "II 621G 1561G 0 50000"}, Ledger("621G"))
+        Assert.Equal({"50000 20000"}, Report("GA11", "1561G", "BaseDebB", "BaseCrdB"))
+    End Sub
+    ' The rules of the posting, on vouchers as their parts' saves leave them, posted by GRP for the month: with the setup's IsDisPost
+    ' a note's discount goes apart (on DisAcctID against the debt), a note invoiced later puts its VAT on the setup's suspense account,
+    ' its cost is its stock line's (as the costing run prices it); the invoice (SV) moves that VAT to its VAT account with its invoice
+    ' number and books its higher price; a second run replaces the lines (the stale one goes), a journal voucher keeps its own.
+    <Fact>
+    Public Sub RePost_WorksTheLinesOutByTheRulesAndReplacesThem()
+        Books()
+        Exec("INSERT INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, TransID, ObjectID, BranchID) VALUES ('TGX1', 'TGX-SI', CURDATE(), 'SI', '" & Obj & "', '" & JS_BranchID & "'), " &
+             "('TGX2', 'TGX-SV', CURDATE(), 'SV', '" & Obj & "', '" & JS_BranchID & "'), ('TGX3', 'TGX-GJ', CURDATE(), 'GJ', '" & Obj & "', '" & JS_BranchID & "')")
+        Exec("INSERT INTO SM_tblDelivery (MRowID, DebtObjID, DebtAcctID, VatAcctID, CostAcctID, IsNoneVat) VALUES ('TGX1', '" & Obj & "', '131G', '3331G', '641G', 1), ('TGX2', '" & Obj & "', '131G', '3331G', '', 0)")
+        Exec("INSERT INTO SM_tblDeliveryItem (RowID, MRowID, ItemID, QtyUM, BaseAmt, OrglAmt, BaseAmtDis, OrglAmtDis, BaseAmtBefVat, OrglAmtBefVat, VatID, BaseAmtVat, OrglAmtVat, " &
+             "IvmAcctID, OffAcctID, SaleAcctID, DisAcctID) VALUES ('TGX1A', 'TGX1', '" & Item & "', 2, 1000, 1000, 100, 100, 900, 900, 'TGAR10', 90, 90, '1561G', '632G', '5111G', '5211G')")
+        Exec("INSERT INTO IM_tblEntryItem (RowID, MRowID, ItemID, QtyUM1, CostAmt, IvmAcctID, IsInput) VALUES ('TGX1A', 'TGX1', '" & Item & "', 2, 600, '1561G', 0)")
+        Exec("INSERT INTO SM_tblInvoiceItem (RowID, MRowID, BaseAmtBefVat, OrglAmtBefVat, VatID, BaseAmtVat, OrglAmtVat, SaleAcctID) VALUES ('TGX1A', 'TGX2', 950, 950, 'TGAR10', 95, 95, '5111G')")
+        Exec("INSERT INTO GA_tblEntryDev (MRowID, SessionID, InvNo) VALUES ('TGX2', '', 'TGX0001')")
+        Exec("INSERT INTO GA_tblEntryDetail (RowID, MRowID, AccountID, Debit, Credit, iRow) VALUES ('TGX3A', 'TGX3', '641G', 70, 0, 1), ('TGX3B', 'TGX3', '1111G', 0, 70, 2), ('TGX1Z', 'TGX1', '641G', 5, 0, 9)")
+        Exec("INSERT INTO SM_tblSetup (IsDisPost, NoneVatAcctID) VALUES (1, '3388G')")
+        Try
+            For run = 1 To 2
+                OnDialog("GRP", Sub(f)
+                                    Session.Find(Of AP_PeriodList)(f, "AP_PeriodList1").PeriodID1 = Today.ToString("yyyy/MM")
+                                    Session.Find(Of AP_PeriodList)(f, "AP_PeriodList1").PeriodID2 = Today.ToString("yyyy/MM")
+                                    Session.Press(f, "btnPrint")
+                                End Sub)
+            Next
+        Finally
+            Exec("DELETE FROM SM_tblSetup")
+        End Try
+        Assert.Equal({"TGX-SI 131G 1000", "TGX-SI 5111G -1000", "TGX-SI 5211G 100", "TGX-SI 131G -100", "TGX-SI 131G 90", "TGX-SI 3388G -90", "TGX-SI 632G 600", "TGX-SI 1561G -600",
+                      "TGX-SV 131G 50", "TGX-SV 5111G -50", "TGX-SV 131G 5", "TGX-SV 3388G 90", "TGX-SV 3331G -95 TGX0001", "TGX-GJ 641G 70", "TGX-GJ 1111G -70"},
+                     Rows("SELECT CONCAT_WS(' ', e.DocumentID, d.AccountID, CAST(d.Debit - d.Credit AS SIGNED), NULLIF(d.InvNo, '')) FROM GA_tblEntryDetail d JOIN GA_tblEntry e ON e.MRowID = d.MRowID " &
+                          "WHERE e.MRowID LIKE 'TGX%' ORDER BY e.MRowID, d.iRow"))
+        Assert.Equal({"TGX-SI 990", "TGX-SV 55"}, Rows("SELECT CONCAT(l.RefID, ' ', CAST(SUM(d.Debit - d.Credit) AS SIGNED)) FROM DM_tblDebtList l JOIN GA_tblEntryDetail d ON d.DebtID = l.DebtID " &
+                                                      "WHERE l.DebtObjID = '" & Obj & "' GROUP BY l.RefID ORDER BY l.RefID"))
+    End Sub
 End Class

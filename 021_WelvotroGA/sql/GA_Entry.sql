@@ -179,16 +179,66 @@ BEGIN
     DELETE e FROM GA_tblEntry e WHERE e.MRowID = MRowID;
 END //
 
--- Marks the entries posted to the ledger: one voucher (MRowID), or all of TransID/BranchID ('' or '%' all) between Date1 and Date2;
--- a voucher whose debits and credits differ stays unposted.
+-- Posts the entries to the ledger: one voucher (MRowID), or all of TransID/BranchID ('' or '%' all) between Date1 and Date2. A module
+-- voucher (SI, ST, SV, PI, PT, PV, II, IE, IA, OF, OT, OV, with its part's row) gets its journal lines worked out again from its own
+-- header and lines (GA_EntryPost.sql) in place of those posted before, its debt lines on its debt document (the one it names, or its
+-- own: DebtID its MRowID, numbered as the voucher, in DM_tblDebtList); vouchers entered as journal lines keep theirs. A voucher whose
+-- debits and credits differ stays unposted.
 CREATE PROCEDURE GA_spEntry_Post(IN SessionID VARCHAR(20), IN TransID VARCHAR(10), IN BranchID VARCHAR(10), IN MRowID VARCHAR(20),
     IN Date1 DATE, IN Date2 DATE)
 BEGIN
-    UPDATE GA_tblEntry e
-       SET e.IsPosted = ((SELECT IFNULL(SUM(d.Debit - d.Credit), 0) FROM GA_tblEntryDetail d WHERE d.MRowID = e.MRowID AND d.SessionID = '') = 0)
+    DROP TEMPORARY TABLE IF EXISTS GA_ttVch;
+    CREATE TEMPORARY TABLE GA_ttVch (PRIMARY KEY (MRowID)) AS
+    SELECT e.MRowID, e.TransID,
+           CASE WHEN e.TransID IN ('SI', 'ST', 'SV') THEN EXISTS (SELECT 1 FROM SM_tblDelivery s WHERE s.MRowID = e.MRowID)
+                WHEN e.TransID IN ('PI', 'PT') THEN EXISTS (SELECT 1 FROM PM_tblReceive r WHERE r.MRowID = e.MRowID)
+                WHEN e.TransID = 'PV' THEN EXISTS (SELECT 1 FROM PM_tblInvoice p WHERE p.MRowID = e.MRowID)
+                WHEN e.TransID IN ('II', 'IE') THEN EXISTS (SELECT 1 FROM IM_tblEntry m WHERE m.MRowID = e.MRowID)
+                WHEN e.TransID = 'IA' THEN EXISTS (SELECT 1 FROM IM_tblAlter a WHERE a.MRowID = e.MRowID)
+                WHEN e.TransID IN ('OF', 'OT') THEN EXISTS (SELECT 1 FROM MM_tblProduct f WHERE f.MRowID = e.MRowID)
+                WHEN e.TransID = 'OV' THEN EXISTS (SELECT 1 FROM OM_tblInvoice o WHERE o.MRowID = e.MRowID)
+                ELSE FALSE END AS IsMod
+      FROM GA_tblEntry e
      WHERE (IFNULL(MRowID, '') <> '' AND e.MRowID = MRowID)
         OR (IFNULL(MRowID, '') = '' AND e.DocumentDate BETWEEN Date1 AND Date2
             AND (IFNULL(TransID, '') IN ('', '%') OR e.TransID = TransID) AND (IFNULL(BranchID, '') IN ('', '%') OR e.BranchID = BranchID));
+    DROP TEMPORARY TABLE IF EXISTS GA_ttPair;
+    CREATE TEMPORARY TABLE GA_ttPair (MRowID VARCHAR(20), Tag CHAR(1), KeyAcct VARCHAR(110), DrAcct VARCHAR(50), CrAcct VARCHAR(50),
+        Amt DECIMAL(18,4), Orgl DECIMAL(18,4), IsBase BOOLEAN, DebtSide SMALLINT, DebtObjID VARCHAR(50), DebtID VARCHAR(50), ProjID VARCHAR(50),
+        JobID VARCHAR(50), CostID VARCHAR(50), VatSide SMALLINT, VatID VARCHAR(20), BefVat DECIMAL(18,4), IsInv BOOLEAN);
+    IF EXISTS (SELECT 1 FROM GA_ttVch v WHERE v.IsMod) THEN
+        CALL GA_spEntryPost_SM();
+        CALL GA_spEntryPost_PM();
+        CALL GA_spEntryPost_IM();
+        CALL GA_spEntryPost_OM();
+        DELETE d FROM GA_tblEntryDetail d JOIN GA_ttVch v ON v.MRowID = d.MRowID AND v.IsMod WHERE d.SessionID = '';
+        -- Each pair's two sides (k 1 the debit, -1 the credit), summed a line per account, offset and debt/VAT data.
+        INSERT INTO GA_tblEntryDetail (RowID, MRowID, SessionID, AccountID, Debit, Credit, OrglAmt, DebtObjID, DebtID, OrglID, OrglRate, ProjID,
+               JobID, CostID, Remark1, Remark2, OffsetID, VatID, VatAcctID, BaseAmtBefVat, BaseAmtVat, InvName, InvAddr, InvForm, InvSeri, InvNo,
+               InvDate, InvCode, InvRemark, InvMode, iRow)
+        SELECT LEFT(REPLACE(UUID(), '-', ''), 20), g.MRowID, '', g.AccountID, IF(g.Amt > 0, g.Amt, 0), IF(g.Amt < 0, -g.Amt, 0),
+               ABS(IF(g.IsBase, g.Amt, g.Orgl)), g.DebtObjID, g.DebtID, IF(g.IsBase, 'VND', e.OrglID), IF(g.IsBase, 1, e.OrglRate), g.ProjID,
+               g.JobID, g.CostID, e.Memo1, e.Memo2, CAST(DENSE_RANK() OVER (PARTITION BY g.MRowID ORDER BY g.PairKey) AS CHAR), g.VatID,
+               IF(g.VatID <> '', g.AccountID, ''), g.BefVat, IF(g.VatID <> '', g.VatSide * g.Amt, 0), IF(g.IsInv, v.InvName, ''),
+               IF(g.IsInv, v.InvAddr, ''), IF(g.IsInv, v.InvForm, ''), IF(g.IsInv, v.InvSeri, ''), IF(g.IsInv, v.InvNo, ''),
+               IF(g.IsInv, v.InvDate, NULL), IF(g.IsInv, v.InvCode, ''), IF(g.IsInv, v.InvRemark, ''), IF(g.IsInv, v.InvMode, ''),
+               ROW_NUMBER() OVER (PARTITION BY g.MRowID ORDER BY g.PairKey, g.Amt < 0, g.AccountID)
+          FROM (SELECT p.MRowID, CONCAT(p.Tag, '|', p.KeyAcct) AS PairKey, IF(x.k = 1, p.DrAcct, p.CrAcct) AS AccountID, p.IsBase,
+                       IF(x.k = p.DebtSide, p.DebtObjID, '') AS DebtObjID, IF(x.k = p.DebtSide, p.DebtID, '') AS DebtID, p.ProjID, p.JobID,
+                       p.CostID, IF(x.k = p.VatSide, p.VatID, '') AS VatID, MAX(p.VatSide) AS VatSide, x.k = p.VatSide AND p.IsInv AS IsInv,
+                       SUM(x.k * p.Amt) AS Amt, SUM(x.k * p.Orgl) AS Orgl, SUM(IF(x.k = p.VatSide, p.BefVat, 0)) AS BefVat
+                  FROM GA_ttPair p JOIN (SELECT 1 AS k UNION ALL SELECT -1) x
+                 GROUP BY p.MRowID, CONCAT(p.Tag, '|', p.KeyAcct), IF(x.k = 1, p.DrAcct, p.CrAcct), p.IsBase, IF(x.k = p.DebtSide, p.DebtObjID, ''),
+                          IF(x.k = p.DebtSide, p.DebtID, ''), p.ProjID, p.JobID, p.CostID, IF(x.k = p.VatSide, p.VatID, ''), x.k = p.VatSide AND p.IsInv
+                HAVING SUM(x.k * p.Amt) <> 0) g
+          JOIN GA_tblEntry e ON e.MRowID = g.MRowID
+          LEFT JOIN GA_tblEntryDev v ON v.MRowID = g.MRowID AND v.SessionID = '';
+        CALL GA_spEntryPost_Debt();
+    END IF;
+    UPDATE GA_tblEntry e JOIN GA_ttVch v ON v.MRowID = e.MRowID
+       SET e.IsPosted = ((SELECT IFNULL(SUM(d.Debit - d.Credit), 0) FROM GA_tblEntryDetail d WHERE d.MRowID = e.MRowID AND d.SessionID = '') = 0);
+    DROP TEMPORARY TABLE IF EXISTS GA_ttPair;
+    DROP TEMPORARY TABLE IF EXISTS GA_ttVch;
 END //
 
 -- The lines of a voucher, or (IsTemp) the lines staged under the session given as MRowID.

@@ -120,7 +120,7 @@ BEGIN
            EXISTS (SELECT 1 FROM GA_tblEntryDetail k WHERE k.MRowID = e.MRowID AND k.SessionID = '' AND k.Credit > 0 AND k.AccountID LIKE vAcct) AS IsDebt,
            IFNULL((SELECT GROUP_CONCAT(DISTINCT p.DocumentID ORDER BY p.DocumentID SEPARATOR ', ')
                      FROM GA_tblEntryDetail q JOIN GA_tblEntry p ON p.MRowID = q.MRowID
-                    WHERE q.SessionID = '' AND q.Debit > 0 AND q.AccountID LIKE vAcct AND q.DebtID = e.DocumentID AND p.MRowID <> e.MRowID), '') AS PayRefID
+                    WHERE q.SessionID = '' AND q.Debit > 0 AND q.AccountID LIKE vAcct AND q.DebtID IN (e.MRowID, e.DocumentID) AND p.MRowID <> e.MRowID), '') AS PayRefID
       FROM GA_tblEntry e
       JOIN GA_tblEntryDetail d ON d.MRowID = e.MRowID AND d.SessionID = '' AND d.InvNo <> ''
      WHERE e.DocumentDate BETWEEN Date1 AND Date2 AND (IFNULL(iData, 0) = 0 OR e.iData = iData)
@@ -130,7 +130,8 @@ BEGIN
 END //
 
 -- Sales documents on the debt account VatAcctID ('' etc.: 131*) of the dates, by object, in VND (V), USD (U) or EUR (E): what each
--- put on the debt, what the receipts that name it (DebtID) took off, the bank fee booked in those receipts, and what is left.
+-- put on the debt, what the receipts that name it (DebtID: its own debt document or its number) took off, the bank fee booked in
+-- those receipts, and what is left.
 CREATE PROCEDURE GA_rptInvOutPay(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN VatAcctID VARCHAR(50), IN iData TINYINT,
     IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
@@ -148,11 +149,11 @@ BEGIN
                    (SELECT IFNULL(SUM(i.QtyUM), 0) FROM SM_tblDeliveryItem i WHERE i.MRowID = e.MRowID) AS QtyUMSI,
                    SUM(d.Debit - d.Credit) AS BaseAmtSI, SUM(IF(d.Debit > 0, 1, -1) * IF(d.OrglAmt <> 0, d.OrglAmt, d.Debit - d.Credit)) AS OrglSI,
                    IFNULL((SELECT SUM(IF(q.OrglAmt <> 0, q.OrglAmt, q.Credit)) FROM GA_tblEntryDetail q
-                            WHERE q.SessionID = '' AND q.Credit > 0 AND q.AccountID LIKE vAcct AND q.DebtID = e.DocumentID AND q.MRowID <> e.MRowID), 0) AS PayCB,
+                            WHERE q.SessionID = '' AND q.Credit > 0 AND q.AccountID LIKE vAcct AND q.DebtID IN (e.MRowID, e.DocumentID) AND q.MRowID <> e.MRowID), 0) AS PayCB,
                    IFNULL((SELECT SUM(IF(f.OrglAmt <> 0, f.OrglAmt, f.Debit)) FROM GA_tblEntryDetail f
                             WHERE f.SessionID = '' AND f.Debit > 0 AND f.AccountID NOT LIKE '11%' AND f.AccountID NOT LIKE vAcct
                               AND f.MRowID IN (SELECT q.MRowID FROM GA_tblEntryDetail q WHERE q.SessionID = '' AND q.Credit > 0
-                                                  AND q.AccountID LIKE vAcct AND q.DebtID = e.DocumentID AND q.MRowID <> e.MRowID)), 0) AS FeeCB
+                                                  AND q.AccountID LIKE vAcct AND q.DebtID IN (e.MRowID, e.DocumentID) AND q.MRowID <> e.MRowID)), 0) AS FeeCB
               FROM GA_tblEntry e JOIN GA_tblEntryDetail d ON d.MRowID = e.MRowID AND d.SessionID = '' AND d.AccountID LIKE vAcct AND d.Debit > 0
               LEFT JOIN GA_tblEntryDev v ON v.MRowID = e.MRowID AND v.SessionID = ''
              WHERE e.DocumentDate BETWEEN Date1 AND Date2 AND (IFNULL(iData, 0) = 0 OR e.iData = iData)
