@@ -531,6 +531,7 @@ Public Class GATests
         Assert.Equal({"TGI1 500", "TGI2 -500"}, Rows("SELECT CONCAT(d.AccountID, ' ', CAST(d.Debit - d.Credit AS SIGNED)) FROM GA_tblEntryDetail d " &
                                                    "JOIN GA_tblEntry e ON e.MRowID = d.MRowID WHERE e.SysID = 'TGI-1' ORDER BY d.iRow"))
     End Sub
+
     ' ---- The module vouchers, entered on their screens, reach the ledger (GA_spEntry_Post) and their debts DM.
     Private Const Obj = "TGAK", Item = "TGAI", Store = "TGAS"
 
@@ -601,6 +602,7 @@ Public Class GATests
         If failed IsNot Nothing Then Throw failed
     End Sub
 
+    ' A sales note of 3 at 45,000 with 10% VAT: its sale and VAT on the customer's debt in GA12.
     <Fact>
     Public Sub SalesNote_FromItsScreen_PostsItsSaleAndVatOnItsDebtThatAReceiptSettles()
         Books()
@@ -640,6 +642,8 @@ Public Class GATests
         Assert.Equal({number & " 0"}, Report("DM16", "131G", "RefID", "BaseDebC"))
         Assert.Equal({"148500 148500"}, Report("GA11", "131G", "BaseDebB", "BaseCrdB"))
     End Sub
+
+    ' A purchase receipt of 5 at 20,000 with 10% VAT: the goods and VAT on the vendor's debt, which DM36 shows owed.
     <Fact>
     Public Sub Receipt_FromItsScreen_PostsTheGoodsAndVatOnItsDebt()
         Books()
@@ -662,6 +666,7 @@ Public Class GATests
         Assert.Equal({Session.Find(Of Control)(screen, "txtDocumentID").Text & " 110000"}, Report("DM36", "331G", "RefID", "BaseCrdC"))
     End Sub
 
+    ' An internal receipt (II) and an issue (IE) at the cost entered, against the offset account of their mode.
     <Fact>
     Public Sub StockVouchers_FromTheirScreens_PostTheirCostAgainstTheirOffsetAccount()
         Books()
@@ -681,6 +686,7 @@ Public Class GATests
         Assert.Equal({"IE 621G 1561G 20000 0", "II 621G 1561G 0 50000"}, Ledger("621G"))
         Assert.Equal({"50000 20000"}, Report("GA11", "1561G", "BaseDebB", "BaseCrdB"))
     End Sub
+
     ' The rules of the posting, on vouchers as their parts' saves leave them, posted by GRP for the month: with the setup's IsDisPost
     ' a note's discount goes apart (on DisAcctID against the debt), a note invoiced later puts its VAT on the setup's suspense account,
     ' its cost is its stock line's (as the costing run prices it); the invoice (SV) moves that VAT to its VAT account with its invoice
