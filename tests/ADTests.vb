@@ -42,6 +42,15 @@ Public Class ADTests
     End Sub
 
     <Fact>
+    Public Sub UserList_PrintsTheAccountsIntoThePreview()
+        Session.UserAdd("TADU2", "pw", False)
+        Dim screen = Session.Open("ADU")
+        Session.Press(screen, "btnPrint")
+        Dim shown = Session.Printed(screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Last())
+        Assert.Contains(shown, Function(t) t.StartsWith("TADU2 TADU2 "))
+    End Sub
+
+    <Fact>
     Public Sub MenuAllow_TakesARightAwayAndTheCodeIsRefused()
         Session.UserAdd("TADP1", "pw", False)
         For Each run In {True, False}
