@@ -133,7 +133,8 @@ CREATE TABLE SM_tblDeliveryCom LIKE SM_tblOrderCom;
 DELIMITER //
 
 -- The order list of SM_frmOrder (alias S in the screen's Where), with the fields its header binds and its lines' totals (number and
--- date also as DocumentID/DocumentDate, which IM's pickers read).
+-- date also as DocumentID/DocumentDate, which IM's pickers read): the orders of TransID; a picker passing another kind (SI's, ST's,
+-- the master plan's) gets every order.
 CREATE PROCEDURE SM_spOrder_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
     SET @SM_sql = CONCAT('SELECT S.* FROM (SELECT o.*, DATE_FORMAT(o.OrderDate, ''%Y/%m'') AS PeriodID, o.OrderID AS DocumentID, o.OrderDate AS DocumentDate, ',
@@ -143,7 +144,7 @@ BEGIN
         '(SELECT IFNULL(SUM(d.OrglAmt), 0) FROM SM_tblOrderItem d WHERE d.MRowID = o.MRowID) AS OrglAmt, ',
         '(SELECT IFNULL(SUM(d.BaseAmt), 0) FROM SM_tblOrderItem d WHERE d.MRowID = o.MRowID) AS BaseAmt ',
         'FROM SM_tblOrder o LEFT JOIN CL_tblObjectList c ON c.ObjectID = o.ObjectID ',
-        'WHERE (o.TransID = ? OR ? NOT IN (SELECT t.TransID FROM AD_tblTransList t WHERE t.ModuleID = ''SM''))) S ',
+        'WHERE (o.TransID = ? OR ? NOT IN (SELECT x.TransID FROM SM_tblOrder x))) S ',
         IFNULL(`Where`, ''), ' ORDER BY S.OrderDate, S.OrderID');
     PREPARE SM_stmt FROM @SM_sql;
     EXECUTE SM_stmt USING TransID, TransID;

@@ -103,13 +103,15 @@ BEGIN
            s.OrderDate AS SODate, '' AS IRSRowID, '' AS SIMRowID, o.ItemID, IFNULL(c.ItemName1, '') AS ItemName1,
            IFNULL(c.ItemName1, '') AS CellHint, IFNULL(c.iItem, 0) AS iItem, o.ColorID, o.SizeID, o.AbcID, '' AS LotID, o.UMID,
            IFNULL(c.UMID1, '') AS UMID1, IFNULL(c.UMID2, '') AS UMID2, IFNULL(c.UMID3, '') AS UMID3, IFNULL(c.Factor, 1) AS Factor,
-           IFNULL(c.Factor1, 1) AS Factor1, IFNULL(c.Factor3, 1) AS Factor3, o.QtyUM AS SOQtyUM, q.QtyLeft AS QtyUM,
+           IFNULL(c.Factor1, 1) AS Factor1, IFNULL(c.Factor3, 1) AS Factor3, IFNULL(c.iDecUM, 0) AS iDecUM, IFNULL(c.iDecUM1, 0) AS iDecUM1,
+           IFNULL(c.iDecUM2, 0) AS iDecUM2, IFNULL(c.iDecUM3, 0) AS iDecUM3, o.QtyUM AS SOQtyUM, q.QtyLeft AS QtyUM,
            IF(o.QtyUM = 0, 0, o.QtyUM1 * q.QtyLeft / o.QtyUM) AS QtyUM1, IF(o.QtyUM = 0, 0, o.QtyUM2 * q.QtyLeft / o.QtyUM) AS QtyUM2,
            IF(o.QtyUM = 0, 0, o.QtyUM3 * q.QtyLeft / o.QtyUM) AS QtyUM3, o.UnitUM,
            ROUND(o.UnitUM * q.QtyLeft, 2) AS OrglAmt, ROUND(o.UnitUM * q.QtyLeft * s.OrglRate, 0) AS BaseAmt, o.PercentDis,
            0 AS OrglAmtDis, 0 AS BaseAmtDis, ROUND(o.UnitUM * q.QtyLeft, 2) AS OrglAmtBefVat, ROUND(o.UnitUM * q.QtyLeft * s.OrglRate, 0) AS BaseAmtBefVat,
            o.VatID, 0 AS OrglAmtVat, 0 AS BaseAmtVat, IF(o.StoreID = '', IFNULL(c.StoreID, ''), o.StoreID) AS StoreID, '' AS LocalID,
            IFNULL(c.IvmAcctID, '') AS IvmAcctID, IFNULL(c.OffAcctID, '') AS OffAcctID, IFNULL(c.SaleAcctID, '') AS SaleAcctID,
+           '' AS DisAcctID, '' AS ProjID, 0 AS CostUM1, 0 AS CostUM2, 0 AS CostAmt, '' AS SignalID, '' AS IdentityID, '' AS RdRowID,
            o.Remark1, o.Remark2, o.Label, 0 AS iRow, '' AS RSID, '' AS SIID, 0 AS IsScale, 0 AS IsFixed, 0 AS IsGift,
            ROUND(o.UnitUM * q.QtyLeft, 2) AS OrglAmtAftVat, ROUND(o.UnitUM * q.QtyLeft * s.OrglRate, 0) AS BaseAmtAftVat
       FROM SM_tblOrderItem o JOIN SM_tblOrder s ON s.MRowID = o.MRowID LEFT JOIN CL_tblItemList c ON c.ItemID = o.ItemID
@@ -122,26 +124,30 @@ BEGIN
 END //
 
 -- The delivery note lines a return may take (SM_frmReturn), with what is left to return of each (its quantity less the saved returns'
--- lines that carry it): IsLoad 0, every line of the notes picked under SessionID; IsLoad 1, the lines ticked under SessionID. The
--- return takes the first line's order, requisition and note numbers (SOID, RSID, SIID) into its boxes and reads the lines' flags.
+-- lines that carry it) at the note's cost (its stock line's, which the costing run sets): IsLoad 0, every line of the notes picked
+-- under SessionID; IsLoad 1, the lines ticked under SessionID. The return takes the first line's order, requisition and note numbers
+-- (SOID, RSID, SIID) into its boxes and reads the lines' flags.
 CREATE PROCEDURE SM_spDeliveryItem_GSI(IN SessionID VARCHAR(20), IN IsLoad BOOLEAN)
 BEGIN
     SELECT LEFT(REPLACE(UUID(), '-', ''), 20) AS RowID, '' AS MRowID, IFNULL(b.SOMRowID, '') AS SOMRowID, IFNULL(b.SODRowID, '') AS SODRowID,
            d.MRowID AS SIMRowID, d.RowID AS SIDRowID, e.DocumentID AS SIID, e.DocumentDate AS SIDate, '' AS IRSRowID, d.ItemID,
            IFNULL(c.ItemName1, '') AS ItemName1, IFNULL(c.ItemName1, '') AS CellHint, IFNULL(c.iItem, 0) AS iItem, d.ColorID, d.SizeID,
            d.AbcID, d.LotID, d.UMID, IFNULL(c.UMID1, '') AS UMID1, IFNULL(c.UMID2, '') AS UMID2, IFNULL(c.UMID3, '') AS UMID3,
-           IFNULL(c.Factor, 1) AS Factor, IFNULL(c.Factor1, 1) AS Factor1, IFNULL(c.Factor3, 1) AS Factor3, d.QtyUM AS SIQtyUM,
+           IFNULL(c.Factor, 1) AS Factor, IFNULL(c.Factor1, 1) AS Factor1, IFNULL(c.Factor3, 1) AS Factor3, IFNULL(c.iDecUM, 0) AS iDecUM, IFNULL(c.iDecUM1, 0) AS iDecUM1,
+           IFNULL(c.iDecUM2, 0) AS iDecUM2, IFNULL(c.iDecUM3, 0) AS iDecUM3, d.QtyUM AS SIQtyUM,
            q.QtyLeft AS QtyUM, IF(d.QtyUM = 0, 0, d.QtyUM1 * q.QtyLeft / d.QtyUM) AS QtyUM1, IF(d.QtyUM = 0, 0, d.QtyUM2 * q.QtyLeft / d.QtyUM) AS QtyUM2,
            IF(d.QtyUM = 0, 0, d.QtyUM3 * q.QtyLeft / d.QtyUM) AS QtyUM3, d.UnitUM, ROUND(d.UnitUM * q.QtyLeft, 2) AS OrglAmt,
            ROUND(d.UnitUM * q.QtyLeft * e.OrglRate, 0) AS BaseAmt, 0 AS PercentDis, 0 AS OrglAmtDis, 0 AS BaseAmtDis,
            ROUND(d.UnitUM * q.QtyLeft, 2) AS OrglAmtBefVat, ROUND(d.UnitUM * q.QtyLeft * e.OrglRate, 0) AS BaseAmtBefVat, d.VatID,
            0 AS OrglAmtVat, 0 AS BaseAmtVat, d.StoreID, d.LocalID, d.IvmAcctID, d.OffAcctID, d.SaleAcctID, d.DisAcctID, d.ProjID,
-           d.CostUM1, d.CostUM2, IFNULL(b.Remark1, '') AS Remark1, IFNULL(b.Remark2, '') AS Remark2, 0 AS iRow,
+           IF(d.QtyUM1 = 0, d.CostUM1, IFNULL(k.CostAmt, d.CostAmt) / d.QtyUM1) AS CostUM1, d.CostUM2,
+           IF(d.QtyUM = 0, 0, IFNULL(k.CostAmt, d.CostAmt) * q.QtyLeft / d.QtyUM) AS CostAmt, IFNULL(b.Remark1, '') AS Remark1, IFNULL(b.Remark2, '') AS Remark2, 0 AS iRow,
            IFNULL((SELECT so.OrderID FROM SM_tblOrder so WHERE so.MRowID = b.SOMRowID), '') AS SOID, '' AS RSID,
            CAST(d.IsScale AS SIGNED) AS IsScale, CAST(d.IsFixed AS SIGNED) AS IsFixed, CAST(d.IsGift AS SIGNED) AS IsGift,
            ROUND(d.UnitUM * q.QtyLeft, 2) AS OrglAmtAftVat, ROUND(d.UnitUM * q.QtyLeft * e.OrglRate, 0) AS BaseAmtAftVat
       FROM SM_tblDeliveryItem d JOIN GA_tblEntry e ON e.MRowID = d.MRowID AND e.TransID = 'SI'
       LEFT JOIN SM_tblDeliverySub b ON b.RowID = d.RowID LEFT JOIN CL_tblItemList c ON c.ItemID = d.ItemID
+      LEFT JOIN IM_tblEntryItem k ON k.RowID = d.RowID
       JOIN (SELECT x.RowID, x.QtyUM - IFNULL((SELECT SUM(r.QtyUM) FROM SM_tblDeliverySub rb JOIN SM_tblDeliveryItem r ON r.RowID = rb.RowID
                                                JOIN GA_tblEntry re ON re.MRowID = r.MRowID AND re.TransID = 'ST'
                                               WHERE rb.SIMRowID = x.MRowID AND rb.SODRowID = IFNULL(xb.SODRowID, '') AND r.ItemID = x.ItemID), 0) AS QtyLeft
@@ -194,7 +200,8 @@ BEGIN
            d.RowID AS SQDRowID, q.QuoteID AS SQID, q.QuoteDate AS SQDate, d.DevDate, NULL AS LtdDate, d.StoreID, d.ItemID,
            IFNULL(c.ItemName1, '') AS ItemName1, IFNULL(c.ItemName1, '') AS CellHint, IFNULL(c.iItem, 0) AS iItem, d.ColorID, d.SizeID,
            d.AbcID, d.UMID, IFNULL(c.UMID1, '') AS UMID1, IFNULL(c.UMID2, '') AS UMID2, IFNULL(c.UMID3, '') AS UMID3,
-           IFNULL(c.Factor, 1) AS Factor, IFNULL(c.Factor1, 1) AS Factor1, IFNULL(c.Factor3, 1) AS Factor3, d.QtyUM, d.QtyUM1, d.QtyUM2,
+           IFNULL(c.Factor, 1) AS Factor, IFNULL(c.Factor1, 1) AS Factor1, IFNULL(c.Factor3, 1) AS Factor3, IFNULL(c.iDecUM, 0) AS iDecUM,
+           IFNULL(c.iDecUM1, 0) AS iDecUM1, IFNULL(c.iDecUM2, 0) AS iDecUM2, IFNULL(c.iDecUM3, 0) AS iDecUM3, d.QtyUM, d.QtyUM1, d.QtyUM2,
            d.QtyUM3, d.UnitUM, d.OrglAmt, d.BaseAmt, d.PercentDis, d.OrglAmtDis, d.BaseAmtDis, d.OrglAmtBefVat, d.BaseAmtBefVat, d.VatID,
            d.OrglAmtVat, d.BaseAmtVat, d.OrglAmtBefVat + d.OrglAmtVat AS OrglAmtAftVat, d.BaseAmtBefVat + d.BaseAmtVat AS BaseAmtAftVat,
            d.Margin1, d.Margin2, d.Remark1, d.Remark2, d.SignalID, FALSE AS IsReserve, d.Label, 0 AS iRow
@@ -211,7 +218,8 @@ BEGIN
            '' AS SQDRowID, o.OrderID AS SOID, o.OrderDate AS SODate, d.DevDate, d.LtdDate, d.StoreID, d.ItemID,
            IFNULL(c.ItemName1, '') AS ItemName1, IFNULL(c.ItemName1, '') AS CellHint, IFNULL(c.iItem, 0) AS iItem, d.ColorID, d.SizeID,
            d.AbcID, d.UMID, IFNULL(c.UMID1, '') AS UMID1, IFNULL(c.UMID2, '') AS UMID2, IFNULL(c.UMID3, '') AS UMID3,
-           IFNULL(c.Factor, 1) AS Factor, IFNULL(c.Factor1, 1) AS Factor1, IFNULL(c.Factor3, 1) AS Factor3, d.QtyUM, d.QtyUM1, d.QtyUM2,
+           IFNULL(c.Factor, 1) AS Factor, IFNULL(c.Factor1, 1) AS Factor1, IFNULL(c.Factor3, 1) AS Factor3, IFNULL(c.iDecUM, 0) AS iDecUM,
+           IFNULL(c.iDecUM1, 0) AS iDecUM1, IFNULL(c.iDecUM2, 0) AS iDecUM2, IFNULL(c.iDecUM3, 0) AS iDecUM3, d.QtyUM, d.QtyUM1, d.QtyUM2,
            d.QtyUM3, d.UnitUM, d.OrglAmt, d.BaseAmt, d.PercentDis, d.OrglAmtDis, d.BaseAmtDis, d.OrglAmtBefVat, d.BaseAmtBefVat, d.VatID,
            d.OrglAmtVat, d.BaseAmtVat, d.OrglAmtBefVat + d.OrglAmtVat AS OrglAmtAftVat, d.BaseAmtBefVat + d.BaseAmtVat AS BaseAmtAftVat,
            d.Margin1, d.Margin2, d.Remark1, d.Remark2, d.SignalID, d.IsReserve <> 0 AS IsReserve, d.Label, 0 AS iRow

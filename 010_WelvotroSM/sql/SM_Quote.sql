@@ -75,7 +75,8 @@ ALTER TABLE SM_tblQuoteComTmp ADD SessionID VARCHAR(20) NOT NULL FIRST, DROP PRI
 
 DELIMITER //
 
--- The quote list of SM_frmQuote (alias Q in the screen's Where), with the fields its header binds and its lines' totals.
+-- The quote list of SM_frmQuote (alias Q in the screen's Where), with the fields its header binds and its lines' totals: the quotes
+-- of TransID; a picker passing another kind (SO's, SM_clsOrderGet) gets every quote.
 CREATE PROCEDURE SM_spQuote_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
     SET @SM_sql = CONCAT('SELECT Q.* FROM (SELECT q.*, DATE_FORMAT(q.QuoteDate, ''%Y/%m'') AS PeriodID, ',
@@ -83,11 +84,11 @@ BEGIN
         '(SELECT IFNULL(SUM(d.OrglAmt), 0) FROM SM_tblQuoteItem d WHERE d.MRowID = q.MRowID) AS OrglAmt, ',
         '(SELECT IFNULL(SUM(d.BaseAmt), 0) FROM SM_tblQuoteItem d WHERE d.MRowID = q.MRowID) AS BaseAmt ',
         'FROM SM_tblQuote q LEFT JOIN CL_tblObjectList c ON c.ObjectID = q.ObjectID ',
-        'LEFT JOIN (SELECT g.RowID, g.SNSigner FROM CL_tblObjectSigner g) s ON s.RowID = q.ObjSignID WHERE q.TransID = ?) Q ',
+        'LEFT JOIN (SELECT g.RowID, g.SNSigner FROM CL_tblObjectSigner g) s ON s.RowID = q.ObjSignID WHERE (q.TransID = ? OR ? NOT IN (SELECT x.TransID FROM SM_tblQuote x))) Q ',
         IFNULL(`Where`, ''), ' ORDER BY Q.QuoteDate, Q.QuoteID');
     SET @SM_t = TransID;
     PREPARE SM_stmt FROM @SM_sql;
-    EXECUTE SM_stmt USING @SM_t;
+    EXECUTE SM_stmt USING @SM_t, @SM_t;
     DEALLOCATE PREPARE SM_stmt;
 END //
 
