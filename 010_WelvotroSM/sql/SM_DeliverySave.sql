@@ -109,8 +109,8 @@ BEGIN
 END //
 
 -- Adds (iSave 2) or changes a note and puts the lines, commissions and delivery data staged under SessionID in place of its old ones
--- (a blank line: no item, quantity or amount, is left out); returns MRowID, DocumentID, IsReturn. An empty number with IsAutoID gets
--- the next one on FixedID.
+-- (a blank line: no item, quantity or amount, is left out) and its lines in IM_tblEntryItem, where the stock views add them up;
+-- returns MRowID, DocumentID, IsReturn. An empty number with IsAutoID gets the next one on FixedID.
 CREATE PROCEDURE SM_spDelivery_Save(IN MRowID VARCHAR(20), IN DocumentID VARCHAR(50), IN DocumentDate DATETIME, IN EntryTime DATETIME,
     IN Memo1 VARCHAR(250), IN Memo2 VARCHAR(250), IN ObjectID VARCHAR(50), IN BranchID VARCHAR(10), IN TransID VARCHAR(10),
     IN OrglID VARCHAR(10), IN OrglRate DECIMAL(18,4), IN iData TINYINT, IN iApp TINYINT, IN DebtDate DATETIME, IN DebtObjID VARCHAR(50),
@@ -166,11 +166,21 @@ BEGIN
         DELETE v FROM GA_tblEntryDev v WHERE v.MRowID = vID AND v.SessionID = '';
         UPDATE GA_tblEntryDev v SET v.MRowID = vID, v.SessionID = '' WHERE v.SessionID = SessionID;
     END IF;
+    -- The stock lines, under the lines' keys: a note's goods go out of their store, a return's come back in, at the line's cost.
+    DELETE k FROM IM_tblEntryItem k WHERE k.MRowID = vID;
+    INSERT INTO IM_tblEntryItem (RowID, MRowID, SOMRowID, SODRowID, IRSRowID, ItemID, ColorID, SizeID, AbcID, LotID, QtyUM1, QtyUM2, QtyUM3,
+           CostAmt, StoreID, LocalID, IvmAcctID, OffAcctID, ProjID, JobID, CostID, Remark1, Remark2, IsScale, IdentityID, RdRowID, IsInput, iRow)
+    SELECT d.RowID, vID, IFNULL(b.SOMRowID, ''), IFNULL(b.SODRowID, ''), IFNULL(b.IRSRowID, ''), d.ItemID, d.ColorID, d.SizeID, d.AbcID,
+           d.LotID, d.QtyUM1, d.QtyUM2, d.QtyUM3, d.CostAmt, d.StoreID, d.LocalID, d.IvmAcctID, d.OffAcctID, d.ProjID, IFNULL(JobID, ''),
+           IFNULL(CostID, ''), IFNULL(b.Remark1, ''), IFNULL(b.Remark2, ''), d.IsScale, d.IdentityID, d.RdRowID, IFNULL(TransID, 'SI') = 'ST', d.iRow
+      FROM SM_tblDeliveryItem d JOIN CL_tblItemList c ON c.ItemID = d.ItemID LEFT JOIN SM_tblDeliverySub b ON b.RowID = d.RowID
+     WHERE d.MRowID = vID;
     SELECT vID AS MRowID, vDoc AS DocumentID, TRUE AS IsReturn;
 END //
 
 CREATE PROCEDURE SM_spDelivery_Del(IN SessionID VARCHAR(20), IN MRowID VARCHAR(20), IN LoginID VARCHAR(20))
 BEGIN
+    DELETE k FROM IM_tblEntryItem k WHERE k.MRowID = MRowID;
     DELETE b FROM SM_tblDeliverySub b WHERE b.MRowID = MRowID;
     DELETE d FROM SM_tblDeliveryItem d WHERE d.MRowID = MRowID;
     DELETE c FROM SM_tblDeliveryCom c WHERE c.MRowID = MRowID;

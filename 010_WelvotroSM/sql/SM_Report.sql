@@ -5,7 +5,8 @@
 
 DELIMITER //
 
--- SM_tmpLine: the lines of the notes and returns dated Date1..Date2 that the filters take; iObject 2 domestic customers, 3 overseas;
+-- SM_tmpLine: the lines of the notes and returns dated Date1..Date2 that the filters take, at the cost of their stock lines (which the
+-- costing run sets); iObject 2 domestic customers, 3 overseas;
 -- IsGift takes the gift lines too; IsDebtObj filters the customer on the note's debtor; IsBranch the branches picked (ADB).
 CREATE PROCEDURE SM_spReport_Lines(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN ObjectID VARCHAR(250), IN StaffID VARCHAR(250),
     IN DeliverID VARCHAR(250), IN StoreID VARCHAR(250), IN ItemGrpID VARCHAR(250), IN ItemID VARCHAR(250), IN ColorID VARCHAR(250),
@@ -22,8 +23,9 @@ BEGIN
            IF(e.TransID = 'ST', -1, 1) * i.QtyUM1 AS QtyUM1, IF(e.TransID = 'ST', -1, 1) * i.BaseAmt AS BaseAmt,
            IF(e.TransID = 'ST', -1, 1) * i.BaseAmtDis AS BaseAmtDis, IF(e.TransID = 'ST', -1, 1) * i.BaseAmtBefVat AS BaseAmtBefVat,
            IF(e.TransID = 'ST', -1, 1) * i.BaseAmtVat AS BaseAmtVat, IF(e.TransID = 'ST', -1, 1) * (i.BaseAmtBefVat + i.BaseAmtVat) AS BaseAmtAftVat,
-           IF(e.TransID = 'ST', -1, 1) * i.CostAmt AS CostAmt
+           IF(e.TransID = 'ST', -1, 1) * IFNULL(k.CostAmt, i.CostAmt) AS CostAmt
       FROM GA_tblEntry e JOIN SM_tblDeliveryItem i ON i.MRowID = e.MRowID LEFT JOIN SM_tblDelivery h ON h.MRowID = e.MRowID
+      LEFT JOIN IM_tblEntryItem k ON k.RowID = i.RowID
       LEFT JOIN SM_tblDeliverySub s ON s.RowID = i.RowID LEFT JOIN SM_tblOrder r ON r.MRowID = s.SOMRowID
       LEFT JOIN CL_tblObjectList o ON o.ObjectID = e.ObjectID LEFT JOIN CL_tblObjectList f ON f.ObjectID = h.StaffID
       LEFT JOIN CL_tblObjectList g ON g.ObjectID = h.DeliverID LEFT JOIN CL_tblItemList c ON c.ItemID = i.ItemID
