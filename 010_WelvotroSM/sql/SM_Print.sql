@@ -126,6 +126,36 @@ BEGIN
     CALL SM_spPrintKeep(OutputName, 'SM_tmpResultCom');
 END //
 
+-- The discount policies picked (SDM): one row a line and customer (a policy with no customer: one row a line); Qty, Price and
+-- Amount: the quantity from, the discount a unit and the percent.
+CREATE PROCEDURE SM_prtMatrixDis(IN SessionID VARCHAR(20), IN OutputName VARCHAR(100))
+BEGIN
+    DROP TEMPORARY TABLE IF EXISTS SM_ttPrint;
+    CREATE TEMPORARY TABLE SM_ttPrint AS
+    SELECT p.MRowID, p.MatrixID AS DocID, p.Date1 AS DocDate, p.Date2, p.Memo1, IFNULL(b.ObjectID, '') AS ObjectID, d.ItemID,
+           IFNULL(i.ItemName1, '') AS ItemName1, IFNULL(i.UMID, '') AS UMID, d.QtyUM1 AS Qty, d.UnitDis1 AS Price, d.PerDis AS Amount
+      FROM SM_tblMatrixDis p JOIN CZ_tblSelectedList s ON s.SessionID = SessionID AND s.MRowID = p.MRowID
+      JOIN SM_tblMatrixDisItem d ON d.MRowID = p.MRowID LEFT JOIN SM_tblMatrixDisObj b ON b.MRowID = p.MRowID
+      LEFT JOIN CL_tblItemList i ON i.ItemID = d.ItemID
+     ORDER BY p.MatrixID, b.ObjectID, d.ItemID, d.QtyUM1;
+    CALL SM_spPrintKeep(OutputName, 'SM_tmpMatrixDis');
+END //
+
+-- The commission policies picked (SPC): one row a line; ObjectID the receiver; Qty, Price and Amount: the sales from, the percent
+-- and the commission on them.
+CREATE PROCEDURE SM_prtMatrixCom(IN SessionID VARCHAR(20), IN OutputName VARCHAR(100))
+BEGIN
+    DROP TEMPORARY TABLE IF EXISTS SM_ttPrint;
+    CREATE TEMPORARY TABLE SM_ttPrint AS
+    SELECT p.MRowID, p.MatrixID AS DocID, p.Date1 AS DocDate, p.Date2, p.Memo1, d.ReceiverID AS ObjectID, d.ItemID,
+           IFNULL(i.ItemName1, '') AS ItemName1, IFNULL(i.UMID, '') AS UMID, d.SaleValue AS Qty, d.SaleCom AS Price,
+           ROUND(d.SaleValue * d.SaleCom / 100, 2) AS Amount
+      FROM SM_tblMatrixCom p JOIN CZ_tblSelectedList s ON s.SessionID = SessionID AND s.MRowID = p.MRowID
+      JOIN SM_tblMatrixComItem d ON d.MRowID = p.MRowID LEFT JOIN CL_tblItemList i ON i.ItemID = d.ItemID
+     ORDER BY p.MatrixID, d.ReceiverID, d.RowID;
+    CALL SM_spPrintKeep(OutputName, 'SM_tmpMatrixCom');
+END //
+
 -- The plan's lines with their orders; iReport 1 (SM1) in the item's first unit, 2 (SM2) in its packing unit (UMID3).
 CREATE PROCEDURE SM_prtMaster(IN SessionID VARCHAR(20), IN iReport TINYINT, IN OutputName VARCHAR(100))
 BEGIN

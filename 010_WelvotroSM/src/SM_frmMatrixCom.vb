@@ -547,7 +547,11 @@ Public Class SM_frmMatrixCom
         txtMatrixID.Focus()
     End Sub
     Private Sub JS_ActionBar1_ClickPrint(ByVal Sender As System.Object, ByVal e As System.EventArgs) Handles JS_ActionBar1.ClickPrint
-
+        ' One row ticked, or the document page shown: the shown policy alone; else the ticked ones.
+        Dim sFilter As String = ""
+        If dgvList.GetSelectedRows.Count <= 1 OrElse tabList.SelectedTabPage.Name.Equals(pageDoc.Name) Then sFilter = txtMRowID.Text
+        List.SessionID = AP.Func.ListPrt(MenuAllow.MenuID, dgvList, sFilter, "MRowID")
+        List.ListPrint()
     End Sub
     Private Sub JS_ActionBar1_ClickSaveBef(sender As Object, e As EventArgs) Handles JS_ActionBar1.ClickSaveBef
         Call SetActionBar()

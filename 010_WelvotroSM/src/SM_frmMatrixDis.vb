@@ -613,7 +613,11 @@ L001:
     End Sub
 
     Private Sub JS_ActionBar1_ClickPrint(Sender As Object, e As EventArgs) Handles JS_ActionBar1.ClickPrint
-
+        ' One row ticked, or the document page shown: the shown policy alone; else the ticked ones.
+        Dim sFilter As String = ""
+        If dgvList.GetSelectedRows.Count <= 1 OrElse tabList.SelectedTabPage.Name.Equals(pageDoc.Name) Then sFilter = txtMRowID.Text
+        List.SessionID = AP.Func.ListPrt(MenuAllow.MenuID, dgvList, sFilter, "MRowID")
+        List.ListPrint()
     End Sub
 
     Private Sub JS_ActionBar1_ClickSaveBef(sender As Object, e As EventArgs) Handles JS_ActionBar1.ClickSaveBef

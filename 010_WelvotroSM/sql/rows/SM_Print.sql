@@ -254,8 +254,9 @@ INSERT INTO FR_tblFastReportSQL (MRowID, DataID, SQLQuery, IsPivot) VALUES
 ('FRSMSO301', 'DT1', 'SELECT * FROM [z@OutputName_SM_tmpOrder] ORDER BY OrderDate, OrderID, iRow', 1),
 ('FRSMSQ101', 'DT1', 'SELECT * FROM [z@OutputName_SM_tmpQuote] ORDER BY QuoteDate, QuoteID, iRow', 1);
 
--- The templates of the price sheets and policies (SPS, SPR, SPM), the selling costs (SRC) the master plans (SM1, SM2) and the orders' material needs (SMMP), one layout
--- over SM_prtPriceStd's .. SM_prtMaster's tables (SM_Print.sql): title {T}, the headers of Qty, Price and Amount {Q}, {P}, {A}.
+-- The templates of the price sheets and policies (SPS, SPR, SPM), the selling costs (SRC), the discount and commission policies (SDM,
+-- SPC), the master plans (SM1, SM2) and the orders' material needs (SMMP), one layout over SM_prtPriceStd's .. SM_prtMaster's tables
+-- (SM_Print.sql): title {T}, the headers of Qty, Price and Amount {Q}, {P}, {A}.
 SET @SM_frx = N'<?xml version="1.0" encoding="utf-8"?>
 <Report ReportInfo.Name="{N}">
   <Dictionary>
@@ -295,6 +296,8 @@ SELECT t.MRowID, t.ReportID, t.Name1, t.Name2, UPPER(t.Name1), UPPER(t.Name2), '
         UNION ALL SELECT 'FRSMSPR01', 'SPR', N'Khung giá bán', 'Price ranges', 'SM_prtPriceRange', N'Giá thấp nhất', N'Giá cao nhất', N'Biên độ'
         UNION ALL SELECT 'FRSMSPM01', 'SPM', N'Chính sách giá bán', 'Price policies', 'SM_prtPriceMatrix', N'Số lượng từ', N'Đơn giá', N'Thành tiền'
         UNION ALL SELECT 'FRSMSRC01', 'SRC', N'Chi phí bán hàng', 'Selling costs', 'SM_prtResultCom', N'Doanh số', N'Tỷ lệ', N'Hoa hồng'
+        UNION ALL SELECT 'FRSMSDM01', 'SDM', N'Chính sách chiết khấu', 'Discount policies', 'SM_prtMatrixDis', N'Số lượng từ', N'Chiết khấu', N'% chiết khấu'
+        UNION ALL SELECT 'FRSMSPC01', 'SPC', N'Chính sách hoa hồng', 'Commission policies', 'SM_prtMatrixCom', N'Doanh số từ', N'Tỷ lệ', N'Hoa hồng'
         UNION ALL SELECT 'FRSMSM101', 'SM1', N'Kế hoạch giao hàng', 'Delivery plan', 'SM_prtMaster', N'Số lượng', N'Đơn giá', N'Thành tiền'
         UNION ALL SELECT 'FRSMSM201', 'SM2', N'Kế hoạch giao hàng đóng gói', 'Packed delivery plan', 'SM_prtMaster', N'Số kiện', N'Đơn giá', N'Thành tiền'
         UNION ALL SELECT 'FRSMSMP01', 'SMMP', N'Hoạch định nhu cầu', 'Material requirements', 'SM_prtOrderMP', N'SL sản phẩm', N'Định mức', N'Nhu cầu') t;
@@ -303,6 +306,8 @@ INSERT INTO FR_tblFastReportSQL (MRowID, DataID, SQLQuery, IsPivot) VALUES
 ('FRSMSPR01', 'DT1', 'SELECT * FROM [z@OutputName_SM_tmpPriceRange] ORDER BY DocID, ItemID', 1),
 ('FRSMSPM01', 'DT1', 'SELECT * FROM [z@OutputName_SM_tmpPriceMatrix] ORDER BY DocID, ObjectID, ItemID, Qty', 1),
 ('FRSMSRC01', 'DT1', 'SELECT * FROM [z@OutputName_SM_tmpResultCom] ORDER BY DocID, ObjectID', 1),
+('FRSMSDM01', 'DT1', 'SELECT * FROM [z@OutputName_SM_tmpMatrixDis] ORDER BY DocID, ObjectID, ItemID, Qty', 1),
+('FRSMSPC01', 'DT1', 'SELECT * FROM [z@OutputName_SM_tmpMatrixCom] ORDER BY DocID, ObjectID, ItemID', 1),
 ('FRSMSM101', 'DT1', 'SELECT * FROM [z@OutputName_SM_tmpMaster] ORDER BY DocID, DocDate', 1),
 ('FRSMSM201', 'DT1', 'SELECT * FROM [z@OutputName_SM_tmpMaster] ORDER BY DocID, DocDate', 1),
 ('FRSMSMP01', 'DT1', 'SELECT * FROM [z@OutputName_SM_tmpOrderMP] ORDER BY ObjectID, ItemID', 1);
