@@ -41,7 +41,7 @@ Public Class SMTests
         Next
         Exec("DELETE FROM SM_tblResultCom WHERE Memo1 LIKE 'T7%'")
         Exec("DELETE FROM SM_tblDeliveryTmp WHERE SessionID LIKE 'T7S%'")
-        For Each t In {"SM_tblDeliveryItem", "SM_tblDeliverySub", "SM_tblDelivery", "GA_tblEntry"}
+        For Each t In {"SM_tblDeliveryItem", "SM_tblDeliverySub", "SM_tblDelivery", "IM_tblEntryItem", "GA_tblEntry"}
             Exec("DELETE FROM " & t & " WHERE MRowID IN (SELECT e.MRowID FROM (SELECT MRowID FROM GA_tblEntry WHERE ObjectID = '" & Customer & "') e)")
         Next
         JS_dtObject = Nothing : JS_dtItem = Nothing : JS_dtOrgl = Nothing : JS_dtUnit = Nothing
@@ -162,8 +162,8 @@ Public Class SMTests
         JS_dtAcct = Nothing : JS_dtStore = Nothing : JS_dtVat = Nothing
     End Sub
 
-    ' Enters on the note's or return's screen the customer, salesman, payment, accounts and a line of 2 at 100; saves and reopens it.
-    Private Shared Function EnterNote(code As String) As Form
+    ' A new note or return on its screen with the customer, salesman, payment and accounts entered.
+    Private Shared Function NewNote(code As String) As Form
         NoteAccounts()
         Dim screen = Session.Open(code)
         Session.Press(screen, "btnAdd")
@@ -176,6 +176,12 @@ Public Class SMTests
         Session.Enter(screen, "cmbDebtAcctID", "131T7")
         Session.Enter(screen, "cmbVatAcctID", "3331T7")
         Session.Enter(screen, "cmbCostAcctID", "641T7")
+        Return screen
+    End Function
+
+    ' Enters on the note's or return's screen the customer, salesman, payment, accounts and a line of 2 at 100; saves and reopens it.
+    Private Shared Function EnterNote(code As String) As Form
+        Dim screen = NewNote(code)
         Line(screen, "dgvItem", "ItemID", Item)
         Session.Find(Of GridView)(screen, "dgvAcct").SetRowCellValue(0, "OffAcctID", "632T7")
         Session.Find(Of GridView)(screen, "dgvAcct").SetRowCellValue(0, "DisAcctID", "521T7")
@@ -281,6 +287,24 @@ Public Class SMTests
         EnterNote("ST")
     End Sub
 
+    ' A note takes its goods out of their store and a return brings them back: IM12 shows the 10 received less the note's 2, then 10.
+    <Fact>
+    Public Sub Delivery_TakesTheGoodsOutOfStockAndTheReturnBringsThemBack()
+        Clear()
+        Exec("INSERT INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, ObjectID, BranchID, TransID) VALUES ('T7SII', 'T7II-1', CURDATE() - INTERVAL 1 DAY, '" & Customer & "', '" & JS_BranchID & "', 'II')")
+        Exec("INSERT INTO IM_tblEntryItem (RowID, MRowID, ItemID, StoreID, IvmAcctID, QtyUM1, CostAmt) VALUES ('T7SII', 'T7SII', '" & Item & "', 'T7K', '156T7', 10, 700)")
+        Dim stock = Function()
+                        Dim screen = Session.Open("IM12")
+                        Session.Find(Of Welvotro.AP.AP_ucPrintListed)(screen, "AP_ItemListed1").Text = Item
+                        Session.Press(screen, "btnGrid")
+                        Return Grid(screen, "dgbGrid", "ItemID", "DQtyUM1")
+                    End Function
+        EnterNote("SI")
+        Assert.Equal({Item & " 8"}, stock())
+        EnterNote("ST")
+        Assert.Equal({Item & " 10"}, stock())
+    End Sub
+
     ' The return's note picker lists the customer's approved note; its line, ticked, comes into the return as the quantity left.
     <Fact>
     Public Sub Return_PickingANoteTakesItsLine()
@@ -293,27 +317,36 @@ Public Class SMTests
         For Each box In {"slkObjectID", "slkDebtObjID"}
             Session.Enter(screen, box, Customer)
         Next
-        Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabDetail")
-        Invoke(tabs, "RaiseHeaderButtonClick", tabs.CustomHeaderButtons.Cast(Of Object).Single(Function(b) "Tool".Equals(CObj(b).Tag)))
-        Using OnDialog(Of Welvotro.SM.SM_frmReturnGSI)(Sub(f)
-                                                          Dim list = Session.Find(Of GridView)(f, "dgvList")
-                                                          list.SelectRow(Enumerable.Range(0, list.RowCount).Single(Function(i) CStr(list.GetRowCellValue(i, "DocumentID")) = note))
-                                                          Dim bar = Session.Find(Of Control)(f, "JS_PrintBar1")
-                                                          Session.Press(bar, "btnGrid")
-                                                          Session.Find(Of Welvotro.Libs.JS_GridBand)(f, "dgbItem").CheckSelection.SelectRow(0, True)
-                                                          Session.Press(bar, "btnPivot")
-                                                      End Sub)
-            Dim box = Session.Find(Of DevExpress.XtraEditors.ButtonEdit)(screen, "txtSIID")
-            box.PerformClick(box.Properties.Buttons(0))
-            Application.DoEvents()
-        End Using
+        PickFrom(Of Welvotro.SM.SM_frmReturnGSI)(screen, "txtSIID", "DocumentID", note)
         Assert.Equal(note & " " & Item & " 2", Session.Find(Of Control)(screen, "txtSIID").Text & " " & Cell(screen, "dgvItem", "ItemID") & " " & Cell(screen, "dgvItem", "QtyUM"))
     End Sub
 
-    ' Types a document number into the screen's tools flyout, as the user opens it from the lines' header, and takes its lines.
-    Private Shared Sub Take(screen As Form, box As String, number As String)
+    ' Opens the screen's tools flyout from the lines' header, as the user does.
+    Private Shared Sub Tools(screen As Form)
         Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabDetail")
-        Invoke(tabs, "RaiseHeaderButtonClick", tabs.CustomHeaderButtons.Cast(Of Object).Single(Function(b) "Tool".Equals(CObj(b).Tag)))
+        Invoke(tabs, "RaiseHeaderButtonClick", tabs.CustomHeaderButtons.Cast(Of Object).First(Function(b) {"Tool", "Ultilites"}.Contains(CStr(CObj(b).Tag))))
+    End Sub
+
+    ' Presses the button of the tools flyout's box and, in the picker T it opens, ticks the document whose field is value and its first line.
+    Private Shared Sub PickFrom(Of T As Form)(screen As Form, box As String, field As String, value As String)
+        Tools(screen)
+        Using OnDialog(Of T)(Sub(f)
+                                 Dim list = Session.Find(Of GridView)(f, "dgvList")
+                                 list.SelectRow(Enumerable.Range(0, list.RowCount).Single(Function(i) CStr(list.GetRowCellValue(i, field)) = value))
+                                 Dim bar = Session.Find(Of Control)(f, "JS_PrintBar1")
+                                 Session.Press(bar, "btnGrid")
+                                 Session.Find(Of Welvotro.Libs.JS_GridBand)(f, "dgbItem").CheckSelection.SelectRow(0, True)
+                                 Session.Press(bar, "btnPivot")
+                             End Sub)
+            Dim edit = Session.Find(Of DevExpress.XtraEditors.ButtonEdit)(screen, box)
+            edit.PerformClick(edit.Properties.Buttons(0))
+            Application.DoEvents()
+        End Using
+    End Sub
+
+    ' Types a document number into the screen's tools flyout and takes its lines.
+    Private Shared Sub Take(screen As Form, box As String, number As String)
+        Tools(screen)
         Session.Enter(screen, box, number)
         Session.Press(screen, "btn" & box.Substring(3))
     End Sub
@@ -466,6 +499,27 @@ Public Class SMTests
         Assert.Equal({"11"}, Proc("SM_spDeliveryItem_LimitSO", "SessionID", "T7S5", "MRowID", "").Rows.Cast(Of DataRow).Select(Function(r) CDec(r("QtyUM")).ToString("0")).ToArray())
     End Sub
 
+    ' SI's order picker lists the customer's approved order and brings in what is left of its line, 4 of 10; 5 is refused as more than
+    ' the order holds, 4 saves.
+    <Fact>
+    Public Sub Delivery_PickingAnOrderTakesWhatIsLeftAndRefusesMore()
+        OrderSixDelivered()
+        Exec("UPDATE SM_tblOrder SET OrderDate = CURDATE(), DebtObjID = ObjectID, StaffID = '" & Staff & "', PaymentID = '" & Pay & "' WHERE MRowID = 'T7SO'")
+        Exec("UPDATE SM_tblOrderItem SET QtyUM1 = 10, VatID = 'T7V' WHERE RowID = 'T7SOL'")
+        Dim screen = NewNote("SI")
+        PickFrom(Of Welvotro.SM.SM_frmDeliveryGSO)(screen, "txtSOID", "OrderID", "T7SO-1")
+        Assert.Equal(Item & " 4", Cell(screen, "dgvItem", "ItemID") & " " & Cell(screen, "dgvItem", "QtyUM"))
+        Session.Find(Of GridView)(screen, "dgvAcct").SetRowCellValue(0, "OffAcctID", "632T7")
+        Session.Find(Of GridView)(screen, "dgvAcct").SetRowCellValue(0, "DisAcctID", "521T7")
+        Dim delivered = "SELECT ROUND(SUM(d.QtyUM)) FROM SM_tblDeliveryItem d JOIN SM_tblDeliverySub b ON b.RowID = d.RowID WHERE b.SODRowID = 'T7SOL'"
+        Line(screen, "dgvItem", "QtyUM", 5D)
+        Save(screen)
+        Assert.Equal({"6"}, Rows(delivered))
+        Line(screen, "dgvItem", "QtyUM", 4D)
+        Save(screen)
+        Assert.Equal({"10"}, Rows(delivered))
+    End Sub
+
     ' A staged price under the range's lowest or over its highest is listed; one inside it is not, nor one of another currency's range.
     <Fact>
     Public Sub PriceRange_ListsTheStagedPricesOutsideTheRange()
@@ -541,10 +595,10 @@ Public Class SMTests
         Session.Press(screen, "btnSave")
         Assert.Equal({"80 240 240"}, Rows("SELECT CONCAT(ROUND(d.UnitUM), ' ', ROUND(d.OrglAmt), ' ', ROUND(d.BaseAmtBefVat)) FROM SM_tblOrderItem d WHERE d.RowID = 'T7SZL'"))
     End Sub
-    ' The sales order as the user enters it: customer, salesman, payment, type and an item line; saved, it comes back on reopen.
-    <Fact>
-    Public Sub Order_SavesTheOrderEnteredOnTheScreenAndItComesBackOnReopen()
+    ' A new order on SO's screen with the customer, salesman, payment and type entered.
+    Private Shared Function NewOrder() As Form
         Clear()
+        NoteAccounts()
         Exec("DELETE d FROM SM_tblOrderItem d JOIN SM_tblOrder o ON o.MRowID = d.MRowID WHERE o.Memo1 = 'T7 đơn hàng'")
         Exec("DELETE FROM SM_tblOrder WHERE Memo1 = 'T7 đơn hàng'")
         Dim screen = Session.Open("SO")
@@ -556,6 +610,13 @@ Public Class SMTests
         Session.Enter(screen, "slkStaffID", Staff)
         Session.Enter(screen, "cmbPaymentID", Pay)
         Session.Enter(screen, "cmbiSOType", "0")
+        Return screen
+    End Function
+
+    ' The sales order as the user enters it: customer, salesman, payment, type and an item line; saved, it comes back on reopen.
+    <Fact>
+    Public Sub Order_SavesTheOrderEnteredOnTheScreenAndItComesBackOnReopen()
+        Dim screen = NewOrder()
         Line(screen, "dgbItem", "ItemID", Item)
         Line(screen, "dgbItem", "QtyUM", 5D, "UnitUM", 100D)
         Save(screen)
@@ -563,6 +624,19 @@ Public Class SMTests
         Pick(reopened, "Memo1", "T7 đơn hàng")
         Assert.Equal(Item & " 5 500", Cell(reopened, "dgbItem", "ItemID") & " " & Cell(reopened, "dgbItem", "QtyUM") & " " & Cell(reopened, "dgbItem", "OrglAmt"))
     End Sub
+    ' SO's quote picker lists the customer's approved quote; its line, ticked, comes into the order, which saves it linked to the quote.
+    <Fact>
+    Public Sub Order_PickingAQuoteTakesItsLine()
+        Dim screen = NewOrder()
+        Exec("DELETE FROM SM_tblQuoteItem WHERE MRowID = 'T7SQ'")
+        Exec("DELETE FROM SM_tblQuote WHERE MRowID = 'T7SQ'")
+        Exec("INSERT INTO SM_tblQuote (MRowID, QuoteID, QuoteDate, ObjectID, StaffID, PaymentID, BranchID) VALUES ('T7SQ', 'T7SQ-1', CURDATE(), '" & Customer & "', '" & Staff & "', '" & Pay & "', '" & JS_BranchID & "')")
+        Exec("INSERT INTO SM_tblQuoteItem (RowID, MRowID, DevDate, StoreID, ItemID, UMID, VatID, QtyUM, QtyUM1, UnitUM) VALUES ('T7SQL', 'T7SQ', CURDATE(), 'T7K', '" & Item & "', 'CAI', 'T7V', 12, 12, 50)")
+        PickFrom(Of Welvotro.SM.SM_frmOrderGSQ)(screen, "txtSQID", "QuoteID", "T7SQ-1")
+        Save(screen)
+        Assert.Equal({"T7SQL 12 600"}, Rows("SELECT CONCAT(d.SQDRowID, ' ', ROUND(d.QtyUM), ' ', ROUND(d.OrglAmt)) FROM SM_tblOrderItem d JOIN SM_tblOrder o ON o.MRowID = d.MRowID WHERE o.Memo1 = 'T7 đơn hàng'"))
+    End Sub
+
     ' The quotation as the user enters it: customer, salesman, payment and an item line; saved, it comes back on reopen.
     <Fact>
     Public Sub Quote_SavesTheQuotationEnteredOnTheScreenAndItComesBackOnReopen()
@@ -688,9 +762,12 @@ Public Class SMTests
 
     ' A report's Print previews its template (ReportID the menu code) over the rows the report wrote: the note T7SI-1 of 4 of the item
     ' (SM11 and its screen's codes, SM14, SM41, SM42, SM59), a return T7ST-1 (SM15), the note's commission to the salesman (SM46), the order
-    ' T7SX-1 (SM61, SM64, SM67, SM69, SM72), closed (SM66), approved (SM68), a parent order (SM65), its master plan T7SM-1 (SM71, SM73), and
-    ' the order T7SO-1 that a note delivers (SM63). SM11's screen and SM64 print with a filter set: the customer.
+    ' T7SX-1 (SM61, SM64, SM67, SM69, SM72), closed (SM66), approved (SM68), a parent order (SM65), its master plan T7SM-1 (SM71, SM73),
+    ' the order T7SO-1 that a note delivers (SM63); the discount and commission policies T7D-9 and T7C-9 shown on their screens (SDM, SPC).
+    ' SM11's screen and SM64 print with a filter set: the customer.
     <Theory>
+    <InlineData("SDM", "T7D-9")>
+    <InlineData("SPC", "T7C-9")>
     <InlineData("SM11", "T7SI-1")>
     <InlineData("SM12", "T7SI-1")>
     <InlineData("SM13", Item)>
@@ -724,6 +801,11 @@ Public Class SMTests
             Dim id = SaveNote("T7SP", "")
             If code = "SM15" Then Stage("T7SR", Item, 1D, 100D) : SaveNote("T7SR", "", "ST")
             If code = "SM46" Then Exec("REPLACE INTO SM_tblDeliveryCom (RowID, MRowID, ReceiverID, ItemID, QtyUM1, PerCom, BaseAmt, ComAmt) VALUES ('T7SC', '" & id & "', '" & Staff & "', '" & Item & "', 4, 5, 400, 20)")
+        ElseIf code = "SDM" OrElse code = "SPC" Then
+            Clear()
+            Dim t = If(code = "SDM", "Dis", "Com")
+            Exec("INSERT INTO SM_tblMatrix" & t & " (MRowID, MatrixID, CalcID, Date1, Date2, Memo1) VALUES ('T7M9', '" & expected & "', 'C01', CURDATE(), CURDATE(), 'T7 in')")
+            Exec("INSERT INTO SM_tblMatrix" & t & "Item (MRowID, ItemID) VALUES ('T7M9', '" & Item & "')")
         ElseIf expected = "T7SO-1" Then
             OrderSixDelivered()
             Exec("UPDATE SM_tblOrder SET OrderDate = CURDATE() WHERE MRowID = 'T7SO'")
@@ -741,17 +823,10 @@ Public Class SMTests
         Dim period = screen.Controls.Find("AP_PeriodDate1", True).OfType(Of Welvotro.AP.AP_ucPeriodDate).SingleOrDefault()
         If period IsNot Nothing Then period.Date1 = Today : period.Date2 = Today
         If TypeOf screen Is Welvotro.SM.SM_rpt11Journal OrElse code = "SM64" Then Session.Find(Of Welvotro.AP.AP_ucPrintListed)(screen, "AP_ObjListed1").Text = Customer
+        If code = "SDM" OrElse code = "SPC" Then Pick(screen, "MatrixID", expected)
         Session.Press(screen, "btnPrint")
         Dim preview = screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single()
-        Dim cells As New List(Of String)
-        Dim walk As Action(Of Control) = Sub(c)
-                                             If TypeOf c Is DataGridView Then cells.AddRange(CType(c, DataGridView).Rows.Cast(Of DataGridViewRow).SelectMany(Function(r) r.Cells.Cast(Of DataGridViewCell).Select(Function(x) CStr(If(x.FormattedValue, "")))))
-                                             For Each child As Control In c.Controls
-                                                 walk(child)
-                                             Next
-                                         End Sub
-        walk(Session.Find(Of Control)(preview, "prcFastReport"))
-        Assert.Contains(expected, cells)
+        Assert.Contains(Session.Printed(preview), Function(l) l.Split(" "c).Contains(expected))
     End Sub
 
     ' A report row's double-click on the order's number opens SO on that order alone (another order of the day, T7SO-2, left out);
