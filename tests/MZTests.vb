@@ -33,7 +33,8 @@ Public Class MZTests
         Exec("DELETE FROM MZ_tblUnfinishedR WHERE ItemID = '" & Product & "'")
         Exec("DELETE FROM MZ_tblRealCost WHERE ItemID = '" & Product & "'")
         Exec("DELETE FROM MZ_tblNormCost WHERE ItemID = '" & Product & "'")
-        JS_dtItem = Nothing
+        Exec("INSERT IGNORE INTO CL_tblJobList (JobID, JobName1) VALUES ('J9Z', 'Xưởng thử')")
+        JS_dtItem = Nothing : JS_dtJob = Nothing
     End Sub
 
     Private Shared Sub Invoke(target As Object, method As String, ParamArray args As Object())
@@ -114,7 +115,6 @@ Public Class MZTests
     Public Sub JobAllo_AutoTakesTheDefaultRatiosAndTheSaveKeepsTheEdit()
         Clear()
         Exec("DELETE FROM MZ_tblJobAllo WHERE JobID = 'J9Z'")
-        Exec("INSERT IGNORE INTO CL_tblJobList (JobID, JobName1) VALUES ('J9Z', 'Xưởng thử')")
         Exec("UPDATE CL_tblItemList SET ItemGrpID = 'G9Z' WHERE ItemID = '" & Product & "'")
         Exec("REPLACE INTO MZ_tblJobDefault (JobID, ItemGrpID, Ratio1, Ratio2, Ratio7) VALUES ('J9Z', 'G9Z', 2, 3, 4)")
         Dim screen = Session.Open("MZJ")
@@ -231,7 +231,7 @@ Public Class MZTests
     End Sub
 
     ' MZ11 from its screen: T9ZO orders 10 T9ZP and 4 came in from J9Z by the period's end; the calculation brings the 6 unfinished,
-    ' at J9Z, and the save keeps them under the new record.
+    ' at J9Z, and the save keeps them under the new record, which Print previews (its template MZ11) under its header.
     <Fact>
     Public Sub UnfinishedF_TheCalculationBringsTheOrdersUnfinishedAndTheSaveKeepsThem()
         Clear()
@@ -249,6 +249,12 @@ Public Class MZTests
         End Using
         Assert.Equal({"6 J9Z"}, Rows("SELECT CONCAT(ROUND(f.QtyUM1U), ' ', f.JobID) FROM MZ_tblUnfinishedF f JOIN MZ_tblUnfinished u ON u.MRowID = f.MRowID " &
             "WHERE u.Memo1 = 'T9Z' AND f.FItemID = '" & Product & "'"))
+        Session.Press(screen, "btnPrint")
+        Dim preview = screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Last()
+        Dim texts = String.Join(" ", Session.Printed(preview))
+        preview.Close()
+        Assert.Contains("Diễn giải: T9Z", texts)
+        Assert.Contains(Product & " Áo thử J9Z CAI 6", texts)
     End Sub
 
     ' Each report's Print previews its template (ReportID the menu code, or code.1 by the default option) over the rows its procedure
