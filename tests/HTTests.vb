@@ -5,7 +5,8 @@
 ' (HT31, HT39), the monthly totals (HT98) and the monthly time sheet (HT62) from the sheets' lines, and the shift list (HTS) with
 ' the default shifts (HT42), the shift plan (HTW), overtime (HTO), HTH's day columns, piece rates (HTP), series ratios (HTCS), leave
 ' adjustments and rules (HT58, HT59), HT35's corrected scans, HT36's days worked, item ratios (HTCI), bonus lines (HTB), HTW's and HTO's Excel
-' sheets and the reports (HT61, HT68, HT72, HT63-HT81) with their prints. Employees, the department and the scans are put in as rows.
+' sheets, the reports (HT61, HT68, HT72, HT63-HT81) with their prints and the screens' prints. Employees, the department and the scans
+' are put in as rows.
 <Collection("Program")>
 Public Class HTTests
     Private Shared Sub Exec(sql As String)
@@ -367,6 +368,49 @@ Public Class HTTests
         Next
         Assert.Equal(shown.Select(Function(x) x.Key & ":FR" & If(x.Key = "HT68", "HT681", x.Key) & "01:" & x.Value), seen)
     End Sub
+
+    ' The screens' Print: a sheet of the code's kind (HTTD's of this month, memo 'In', HTT1's line on the first day; the group and rate
+    ' sheets' lines are no one's) picked on the screen's list previews that line through the code's template; HTS prints its shifts.
+    <Theory>
+    <InlineData("HTV", "HTT8 9 0 1 0 0 0 Ghi in")>
+    <InlineData("HTH", "HTT8 9 0 1 0 0 0 Ghi in")>
+    <InlineData("HTA", "HTT8 4NC 9 Ghi in")>
+    <InlineData("HT21", "HTTS   HTTU 12 Ghi in")>
+    <InlineData("HT22", "HTTS   HTTU 12 Ghi in")>
+    <InlineData("HT24", "HTTS   HTTU 12 Ghi in")>
+    <InlineData("HT25", "HTTS   HTTU 12 Ghi in")>
+    <InlineData("HTP", "HTTS   HTTU 250")>
+    <InlineData("HTW", "HTT8 TG Ghi in")>
+    <InlineData("HTO", "HTT8 2RM   2 Ghi in")>
+    <InlineData("HTS", "HTT8 Ca hành chính 1 8 08:00 12:00 13:00 17:00")>
+    Public Sub Sheet_PrintsItsLinesIntoThePreview(code As String, shown As String)
+        Rows()
+        Dim d1 = "'" & Day1.ToString("yyyy-MM-dd") & "'", d2 = "'" & JS_Date2(Day1).ToString("yyyy-MM-dd") & "'", head = "'HTTQ', '" & code & "', 'CN01', 'HTTD', 'In', "
+        Select Case code
+            Case "HTV", "HTH", "HTA"
+                Exec("INSERT INTO HT_tblTime (MRowID, MenuID, BranchID, DepartID, Memo1, PeriodID, Date1, Date2) VALUES (" & head & "'" & JS_PeriodID & "', " & d1 & ", " & d2 & ")")
+                Exec("INSERT INTO HT_tblTimeDetail (MRowID, EmpRowID, ShiftID, WorkDate, WorkHour1, WorkHourT1, HalfID, Remark) VALUES ('HTTQ', 'HTT1', 'HTT8', " & d1 & ", 9, 1, '4NC', 'Ghi in')")
+            Case "HTW"
+                Exec("INSERT INTO HT_tblShiftVert (MRowID, MenuID, BranchID, DepartID, Memo1, Date1, Date2) VALUES (" & head & d1 & ", " & d2 & ")")
+                Exec("INSERT INTO HT_tblShiftVertDetail (MRowID, EmpRowID, WorkDate, ShiftID, TimeID, Remark) VALUES ('HTTQ', 'HTT1', " & d1 & ", 'HTT8', 'TG', 'Ghi in')")
+            Case "HTO"
+                Exec("INSERT INTO HT_tblTimeOver (MRowID, MenuID, BranchID, DepartID, Memo1, PeriodID) VALUES (" & head & "'" & JS_PeriodID & "')")
+                Exec("INSERT INTO HT_tblTimeOverDetail (MRowID, EmpRowID, ShiftID, OverID, WorkDate, OverHour, Remark) VALUES ('HTTQ', 'HTT1', 'HTT8', '2RM', " & d1 & ", 2, 'Ghi in')")
+            Case Is <> "HTS"
+                Exec("INSERT INTO HT_tblItem (MRowID, MenuID, BranchID, DepartID, Memo1, PeriodID, PeriodID1, PeriodID2, Date1, Date2, WorkDate) VALUES (" & head & "'" &
+                     JS_PeriodID & "', '" & JS_PeriodID & "', '" & JS_PeriodID & "', " & d1 & ", " & d2 & ", " & d1 & ")")
+                Exec("INSERT INTO HT_tblItemDetail (MRowID, EmpRowID, WorkDate, SeriesID, UMID, QtyUM, Price1, Remark) VALUES ('HTTQ', '" & If(code = "HT21" OrElse code = "HT22", "HTT1", "") & "', " &
+                     d1 & ", 'HTTS', 'HTTU', 12, 250, 'Ghi in')")
+        End Select
+        Dim screen = Session.Open(code)
+        If code <> "HTS" Then
+            Dim grid = Session.Find(Of GridView)(screen, "dgvList")
+            grid.FocusedRowHandle = Enumerable.Range(0, grid.RowCount).Single(Function(i) CStr(grid.GetRowCellValue(i, "Memo1")) = "In")
+            Application.DoEvents()
+        End If
+        Session.Press(screen, "btnPrint")
+        Assert.Contains(Session.Printed(screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Last()), Function(l) l.Contains(shown))
+    End Sub
     ' The sheet that a screen's list shows with the memo given, after a reopen.
     Private Shared Function Listed(code As String, memo As String) As Boolean
         Dim grid = Session.Find(Of GridView)(Session.Open(code), "dgvList")
@@ -568,7 +612,7 @@ Public Class HTTests
         Assert.Equal("HTT2:3.00:Từ Excel", CStr(Scalar("SELECT GROUP_CONCAT(d.EmpRowID, ':', d.OverHour, ':', d.Remark) FROM HT_tblTimeOver h JOIN HT_tblTimeOverDetail d ON d.MRowID = h.MRowID WHERE h.Memo1 = 'Tăng ca Excel'")))
     End Sub
 
-    ' HT91: the employee box's picker lists the employees who haven't left (HRE with IsLocked 0); the one picked fills the box.
+    ' HT91: the employee box's picker lists the employees not locked (HRE with IsLocked 0); the one picked fills the box.
     <Fact>
     Public Sub ViewCheck_EmployeePickerFillsTheBox()
         Rows()

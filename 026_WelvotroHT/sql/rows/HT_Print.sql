@@ -212,3 +212,72 @@ INSERT INTO FR_tblFastReportSQL (MRowID, DataID, SQLQuery, IsPivot) VALUES
 ('FRHT7801', 'DT1', 'SELECT * FROM [z@OutputName_HT_tmpItemPriceList] ORDER BY SeriesID, ItemID, StepID, Date1', 1),
 ('FRHT7901', 'DT1', 'SELECT * FROM [z@OutputName_HT_tmpItemPriceSet] ORDER BY Date1, EmpID', 1),
 ('FRHT8101', 'DT1', 'SELECT * FROM [z@OutputName_HT_tmpDayOff] ORDER BY EmpID', 1);
+
+-- The screens' prints (ReportID = menu code, MRowID 'FR<code>01'): the sheets over the tables their print procedures write (the time
+-- sheets HTH, HTV, HTA over HT_prtTimeVert's, the piece sheets HT21, HT22, HT24, HT25 and the rates HTP over HT_prtItem's, the shift
+-- plan HTW over HT_prtShiftVert's, overtime HTO over HT_prtTimeOver's; the sheet's header fields above its lines) and the shift list
+-- HTS, whose Print runs no procedure, over its table. Written through a helper that is dropped again: Head and Cols list
+-- 'Field:Caption' or 'Field:Caption:R' (right-aligned).
+DELIMITER //
+CREATE FUNCTION HT_fnPrintBand(Cols TEXT, Kind VARCHAR(20), Top DECIMAL(8, 2)) RETURNS TEXT DETERMINISTIC
+BEGIN
+    DECLARE i INT DEFAULT 1;
+    DECLARE n INT DEFAULT 1 + LENGTH(Cols) - LENGTH(REPLACE(Cols, ',', ''));
+    DECLARE w DECIMAL(6, 1) DEFAULT ROUND(718.2 / n, 1);
+    DECLARE tok, fld, cap, al, heads, datas TEXT DEFAULT '';
+    WHILE i <= n DO
+        SET tok = TRIM(SUBSTRING_INDEX(SUBSTRING_INDEX(Cols, ',', i), ',', -1));
+        SET fld = SUBSTRING_INDEX(tok, ':', 1);
+        SET cap = SUBSTRING_INDEX(SUBSTRING_INDEX(tok, ':', 2), ':', -1);
+        SET al = IF(LENGTH(tok) - LENGTH(REPLACE(tok, ':', '')) = 2, ' HorzAlign="Right"', '');
+        SET heads = CONCAT(heads, '<TextObject Name="', LEFT(Kind, 1), 'h', i, '" Left="', (i - 1) * w, '" Width="', w, '" Height="18.9" Text="', cap,
+                           IF(Kind = 'PageHeaderBand', CONCAT(': [DT1.', fld, ']"'), CONCAT('"', al, ' Font="Tahoma, 8pt, style=Bold"')), '/>');
+        SET datas = CONCAT(datas, '<TextObject Name="d', i, '" Left="', (i - 1) * w, '" Width="', w, '" Height="18.9" Text="[DT1.', fld, ']"', al, '/>');
+        SET i = i + 1;
+    END WHILE;
+    IF Kind = 'PageHeaderBand' THEN
+        RETURN CONCAT('    <PageHeaderBand Name="PageHead1" Top="', Top, '" Width="718.2" Height="18.9">', heads, '</PageHeaderBand>\n');
+    END IF;
+    RETURN CONCAT('    <ColumnHeaderBand Name="Head1" Top="', Top, '" Width="718.2" Height="18.9">', heads, '</ColumnHeaderBand>\n',
+        '    <DataBand Name="Data1" Top="', Top + 22.9, '" Width="718.2" Height="18.9" DataSource="DT1">', datas, '</DataBand>\n');
+END //
+CREATE PROCEDURE HT_spPrintRow(IN ReportID VARCHAR(20), IN Title VARCHAR(250), IN Head TEXT, IN SQLQuery TEXT, IN Cols TEXT)
+BEGIN
+    INSERT INTO FR_tblFastReport (MRowID, ReportID, ReportName1, ReportName2, ReportTitle1, ReportTitle2, FolderName, FileName, FileSource, iRow)
+    VALUES (CONCAT('FR', ReportID, '01'), ReportID, Title, ReportID, UPPER(Title), ReportID, 'HT', CONCAT(ReportID, '.frx'), CONCAT(
+        '<?xml version="1.0" encoding="utf-8"?>\n<Report ReportInfo.Name="', ReportID, '">\n',
+        '  <Dictionary><TableDataSource Name="DT1" ReferenceName="Data.DT1" Enabled="true"/></Dictionary>\n  <ReportPage Name="Page1">\n',
+        '    <ReportTitleBand Name="Title1" Width="718.2" Height="28.35"><TextObject Name="t1" Width="718.2" Height="28.35" Text="', UPPER(Title),
+        '" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/></ReportTitleBand>\n',
+        IF(Head = '', '', HT_fnPrintBand(Head, 'PageHeaderBand', 32.35)), HT_fnPrintBand(Cols, 'ColumnHeaderBand', IF(Head = '', 32.35, 55.25)),
+        '  </ReportPage>\n</Report>'), 1);
+    INSERT INTO FR_tblFastReportSQL (MRowID, DataID, SQLQuery, IsPivot) VALUES (CONCAT('FR', ReportID, '01'), 'DT1', SQLQuery, 1);
+END //
+DELIMITER ;
+
+SET @Head = N'DepartID:Bộ phận,Date1:Từ ngày,Date2:Đến ngày,Memo1:Diễn giải';
+SET @Time = 'SELECT * FROM [z@OutputName_HT_prtTimeVert] ORDER BY EmpID, WorkDate, ShiftID';
+SET @Cols = N'EmpID:Mã NV,EmpName:Họ tên,WorkDate:Ngày,ShiftID:Ca,WorkHour1:Giờ thời gian:R,WorkHour2:Giờ sản phẩm:R,WorkHourT1:Tăng ca TG:R,WorkHourT2:Tăng ca SP:R,WorkHourN1:Đêm TG:R,WorkHourN2:Đêm SP:R,Remark:Ghi chú';
+CALL HT_spPrintRow('HTH', N'Bảng chấm công mẫu ngang', @Head, @Time, @Cols);
+CALL HT_spPrintRow('HTV', N'Bảng chấm công mẫu dọc', @Head, @Time, @Cols);
+CALL HT_spPrintRow('HTA', N'Bảng chấm công ca nghỉ', @Head, @Time, N'EmpID:Mã NV,EmpName:Họ tên,WorkDate:Ngày,ShiftID:Ca nghỉ,HalfID:Nửa ca,WorkHour1:Giờ:R,Remark:Ghi chú');
+SET @Item = 'SELECT * FROM [z@OutputName_HT_prtItem] ORDER BY MRowID, EmpID, LineDate, SeriesID, ItemID';
+SET @Cols = N'EmpID:Mã NV,EmpName:Họ tên,LineDate:Ngày,SeriesID:Dòng hàng,ItemID:Sản phẩm,StepID:Công đoạn,UMID:ĐVT,QtyUM:Số lượng:R,Remark:Ghi chú';
+CALL HT_spPrintRow('HT21', N'Phiếu chấm sản phẩm riêng (mẫu ngang)', @Head, @Item, @Cols);
+CALL HT_spPrintRow('HT22', N'Phiếu chấm sản phẩm riêng (mẫu dọc)', @Head, @Item, @Cols);
+SET @Cols = N'SeriesID:Dòng hàng,ItemID:Sản phẩm,StepID:Công đoạn,UMID:ĐVT,QtyUM:Số lượng:R,Remark:Ghi chú';
+CALL HT_spPrintRow('HT24', N'Phiếu chấm sản phẩm chung (ngày)', N'DepartID:Bộ phận,WorkDate:Ngày,Memo1:Diễn giải', @Item, @Cols);
+CALL HT_spPrintRow('HT25', N'Phiếu chấm sản phẩm chung (tháng)', N'DepartID:Bộ phận,WorkDate:Ngày,Memo1:Diễn giải', @Item, @Cols);
+CALL HT_spPrintRow('HTP', N'Bảng đơn giá lương sản phẩm', N'Date1:Từ ngày,Date2:Đến ngày,Memo1:Diễn giải', @Item,
+    N'SeriesID:Dòng hàng,ItemID:Sản phẩm,StepID:Công đoạn,UMID:ĐVT,Price1:Đơn giá:R');
+CALL HT_spPrintRow('HTW', N'Bảng phân ca làm việc', @Head, 'SELECT * FROM [z@OutputName_HT_prtShiftVert] ORDER BY MRowID, EmpID, WorkDate',
+    N'EmpID:Mã NV,EmpName:Họ tên,WorkDate:Ngày,ShiftID:Ca,TimeID:Loại giờ,Remark:Ghi chú');
+CALL HT_spPrintRow('HTO', N'Phiếu đăng ký làm thêm giờ', N'DepartID:Bộ phận,PeriodID:Kỳ,Memo1:Diễn giải',
+    'SELECT * FROM [z@OutputName_HT_prtTimeOver] ORDER BY EmpID, WorkDate, Date1',
+    N'EmpID:Mã NV,EmpName:Họ tên,WorkDate:Ngày,ShiftID:Ca,OverID:Loại,Date1:Từ giờ,Date2:Đến giờ,OverHour:Số giờ:R,Remark:Ghi chú');
+CALL HT_spPrintRow('HTS', N'Danh mục ca', '',
+    'SELECT s.ShiftID, s.ShiftName1, s.ShiftWork, s.ShiftHour, DATE_FORMAT(s.Time1, ''%H:%i'') AS Time1, DATE_FORMAT(s.Time2, ''%H:%i'') AS Time2, DATE_FORMAT(s.Time3, ''%H:%i'') AS Time3, DATE_FORMAT(s.Time4, ''%H:%i'') AS Time4, s.ONHour, s.Symbol FROM HT_tblShiftList s ORDER BY s.ShiftID',
+    N'ShiftID:Mã ca,ShiftName1:Tên ca,ShiftWork:Công:R,ShiftHour:Giờ ca:R,Time1:Vào,Time2:Ra,Time3:Vào 2,Time4:Ra 2,ONHour:Giờ đêm:R,Symbol:Ký hiệu');
+
+DROP PROCEDURE HT_spPrintRow;
+DROP FUNCTION HT_fnPrintBand;
