@@ -87,8 +87,8 @@ Public Class IMTests
     End Function
 
     ' Presses the button of box (or the button box) on screen and, in the picker it opens, ticks every document listed (or only the
-    ' document numbered only) and every line of them and takes them.
-    Private Shared Sub Pick(screen As Form, box As String, Optional only As String = Nothing)
+    ' document numbered only) and every line of them and takes them (button: the box's button that opens it).
+    Private Shared Sub Pick(screen As Form, box As String, Optional only As String = Nothing, Optional button As Integer = 0)
         Dim timer As New Timer With {.Interval = 100}
         AddHandler timer.Tick, Sub()
                                    For Each f In Application.OpenForms.OfType(Of JS_Form).Where(Function(g) g.Modal).ToArray()
@@ -108,7 +108,7 @@ Public Class IMTests
                                End Sub
         timer.Start()
         Dim edit = TryCast(Session.Find(Of Control)(screen, box), DevExpress.XtraEditors.ButtonEdit)
-        If edit Is Nothing Then Session.Press(screen, box) Else edit.PerformClick(edit.Properties.Buttons(0))
+        If edit Is Nothing Then Session.Press(screen, box) Else edit.PerformClick(edit.Properties.Buttons(button))
         timer.Dispose()
     End Sub
 
@@ -764,5 +764,54 @@ Public Class IMTests
         Pick(screen, "btnOSS", "T9MPO")
         Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
         Assert.Equal({Item & " 4 T9MPO"}, Enumerable.Range(0, lines.RowCount).Select(Function(i) lines.GetRowCellValue(i, "ItemID") & " " & CDec(lines.GetRowCellValue(i, "QtyUM1")).ToString("0.##") & " " & CStr(lines.GetDataRow(i)("POMRowID"))))
+    End Sub
+
+    ' IS's production-order picker (materials to issue, TransIV ME) lists the material lines of the orders chosen and brings in those ticked.
+    <Fact>
+    Public Sub ProductionOrderPicker_OfAnIssueRequisition_BringsInTheMaterialsOfTheOrder()
+        Clear()
+        Exec("DELETE FROM MM_tblOrderM WHERE MRowID = 'T9MMO'") : Exec("DELETE FROM MM_tblOrder WHERE MRowID = 'T9MMO'")
+        Exec("INSERT INTO MM_tblOrder (MRowID, OrderID, OrderDate, ObjectID, BranchID, TransID) VALUES ('T9MMO', 'T9MMO', CURDATE(), 'T9MO', '" & JS_BranchID & "', 'MO')")
+        Exec("INSERT INTO MM_tblOrderM (RowID, MRowID, MItemID, StoreID, QtyUM1, QtyUM2) VALUES ('T9MMO1', 'T9MMO', '" & Item & "', '" & S1 & "', 7, 7)")
+        Dim screen = Session.Open("IS")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "slkObjectID", "T9MO")
+        Session.Enter(screen, "slkAssignTo", JS_LoginID)
+        Session.Enter(screen, "cmbTransRQ", "MO")
+        Session.Enter(screen, "slkTransIV", "ME")
+        Pick(screen, "txtMOID", "T9MMO", 1)
+        Assert.Equal("T9MMO", Session.Find(Of Control)(screen, "txtMOID").Text)
+        Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
+        Assert.Equal({Item & " 7 T9MMO"}, Enumerable.Range(0, lines.RowCount).Select(Function(i) lines.GetRowCellValue(i, "ItemID") & " " & CDec(lines.GetRowCellValue(i, "QtyUM1")).ToString("0.##") & " " & CStr(lines.GetDataRow(i)("MOMRowID"))))
+    End Sub
+
+    ' II typed on its screen: each line gets its second unit's quantity, and the empty line the grid keeps after them is not saved.
+    <Fact>
+    Public Sub Receipt_TypedOnItsScreen_SavesOnlyItsItemLinesWithTheirSecondUnit()
+        Clear()
+        Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1, UMID1, UMID2, Factor1, iItem) VALUES ('T9IMB', 'Hàng thùng thử', 'KG', 'KG', 1, 1)")
+        Exec("INSERT IGNORE INTO CL_tblItemIEMode (IEModeID, IEModeName1, iIEMode, TransID, OffAcctID) VALUES ('T9MII', 'Nhập thử', 1, 'II', '" & Acct & "')")
+        Dim docs = "SELECT MRowID FROM GA_tblEntry WHERE Memo1 = 'Nhập hai dòng thử'"
+        Exec("DELETE FROM IM_tblEntryItem WHERE MRowID IN (" & docs & ")") : Exec("DELETE FROM GA_tblEntry WHERE Memo1 = 'Nhập hai dòng thử'")
+        Dim screen = Session.Open("II")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "slkIEmodeID", "T9MII")
+        Session.Enter(screen, "slkObjectID", "T9MO")
+        Session.Enter(screen, "txtMemo1", "Nhập hai dòng thử")
+        Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
+        GetType(DevExpress.XtraGrid.Views.Base.BaseView).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lines, {EventArgs.Empty})
+        For Each line In {(0, 12D, 240000D), (1, 7D, 150000D)}
+            lines.FocusedRowHandle = line.Item1
+            For Each cell In {("ItemID", CObj("T9IMB")), ("StoreID", S1), ("IvmAcctID", Acct), ("QtyUM1", line.Item2), ("CostUM1", line.Item3)}
+                lines.SetRowCellValue(line.Item1, cell.Item1, cell.Item2)
+            Next
+        Next
+        Assert.Equal(3, lines.RowCount)
+        Using Session.Answer(DialogResult.Cancel)
+            Session.Press(screen, "btnSave")
+        End Using
+        Assert.Equal(1, CType(screen, JS_Form).iStatus)
+        Assert.Equal({"12 12 2880000", "7 7 1050000"}, Rows("SELECT CONCAT(CAST(QtyUM1 AS SIGNED), ' ', CAST(QtyUM2 AS SIGNED), ' ', CAST(CostAmt AS SIGNED)) " &
+                                                             "FROM IM_tblEntryItem WHERE MRowID IN (" & docs & ") ORDER BY iRow"))
     End Sub
 End Class

@@ -169,7 +169,8 @@ BEGIN
     REPLACE INTO IM_tblEntry (MRowID, IEModeID, StageID, DebtID) VALUES (vID, IFNULL(IEModeID, ''), IFNULL(StageID, ''), IFNULL(DebtID, ''));
     IF EXISTS (SELECT 1 FROM IM_tmpEntryItem t WHERE t.SessionID = SessionID) THEN
         DELETE i FROM IM_tblEntryItem i
-         WHERE i.MRowID = vID AND NOT EXISTS (SELECT 1 FROM IM_tmpEntryItem t WHERE t.SessionID = SessionID AND t.RowID = i.RowID AND t.IsDel = 0);
+         WHERE i.MRowID = vID AND NOT EXISTS (SELECT 1 FROM IM_tmpEntryItem t WHERE t.SessionID = SessionID AND t.RowID = i.RowID AND t.IsDel = 0
+                                                   AND t.ItemID <> '');
         REPLACE INTO IM_tblEntryItem (RowID, MRowID, SOMRowID, MPMRowID, MOMRowID, EOMRowID, IRSRowID, SODRowID, ItemID, ColorID, SizeID,
                AbcID, LotID, QtyUM1, QtyUM2, QtyUM3, CostAmt, StoreID, LocalID, IvmAcctID, OffAcctID, ProjID, JobID, CostID, MachineID,
                SpotID, Remark1, Remark2, IsFixed, IsImp, IsScale, IdentityID, RdRowID, ViewF3ID, IsInput, iRow)
@@ -178,7 +179,7 @@ BEGIN
                t.CostID, t.MachineID, t.SpotID, t.Remark1, t.Remark2, t.IsFixed, t.IsImp, t.IsScale, t.IdentityID, t.RdRowID, t.ViewF3ID,
                IFNULL(TransID, '') = 'II', t.iRow
           FROM IM_tmpEntryItem t
-         WHERE t.SessionID = SessionID AND t.IsDel = 0;
+         WHERE t.SessionID = SessionID AND t.IsDel = 0 AND t.ItemID <> '';
         DELETE t FROM IM_tmpEntryItem t WHERE t.SessionID = SessionID;
     END IF;
     SELECT vID AS MRowID, vDoc AS DocumentID, TRUE AS IsReturn;
@@ -220,24 +221,23 @@ BEGIN
     END IF;
 END //
 
--- The lines of document MRowID, or (IsTemp) the lines staged under the SessionID given as MRowID, with the item's units.
+-- The lines of document MRowID, or (IsTemp) the lines staged under the SessionID given as MRowID, with the item's units; read
+-- from the one table, so that the flags come back as booleans.
 CREATE PROCEDURE IM_spInsideItem_Load(IN UserID VARCHAR(20), IN MRowID VARCHAR(20), IN IsTemp BOOLEAN)
 BEGIN
-    SELECT q.*, IFNULL(l.LotNo, '') AS LotNo, IF(q.QtyUM1 = 0, 0, q.CostAmt / q.QtyUM1) AS CostUM1, IF(q.QtyUM2 = 0, 0, q.CostAmt / q.QtyUM2) AS CostUM2,
-           IFNULL(c.ItemName1, '') AS ItemName1, IFNULL(c.UMID1, '') AS UMID1, IFNULL(c.UMID2, '') AS UMID2, IFNULL(c.UMID3, '') AS UMID3,
-           IFNULL(c.Factor1, 1) AS Factor1, IFNULL(c.Factor3, 1) AS Factor3, c.iDecUM1, c.iDecUM2,
-           c.iDecUM3, IFNULL(c.IsLotSeri, 0) AS IsLotSeri, 0 AS iLocked, '' AS RSID
-      FROM (SELECT i.RowID, i.MRowID, i.SOMRowID, i.MPMRowID, i.MOMRowID, i.EOMRowID, i.IRSRowID, i.SODRowID, i.ItemID, i.ColorID, i.SizeID,
-                   i.AbcID, i.LotID, i.QtyUM1, i.QtyUM2, i.QtyUM3, i.CostAmt, i.StoreID, i.LocalID, i.IvmAcctID, i.OffAcctID, i.ProjID, i.JobID,
-                   i.CostID, i.MachineID, i.SpotID, i.Remark1, i.Remark2, i.IsFixed, i.IsImp, i.IsScale, i.IdentityID, i.RdRowID, i.ViewF3ID, i.iRow
-              FROM IM_tblEntryItem i WHERE NOT IFNULL(IsTemp, 0) AND i.MRowID = MRowID
-            UNION ALL
-            SELECT t.RowID, t.MRowID, t.SOMRowID, t.MPMRowID, t.MOMRowID, t.EOMRowID, t.IRSRowID, t.SODRowID, t.ItemID, t.ColorID, t.SizeID,
-                   t.AbcID, t.LotID, t.QtyUM1, t.QtyUM2, t.QtyUM3, t.CostAmt, t.StoreID, t.LocalID, t.IvmAcctID, t.OffAcctID, t.ProjID, t.JobID,
-                   t.CostID, t.MachineID, t.SpotID, t.Remark1, t.Remark2, t.IsFixed, t.IsImp, t.IsScale, t.IdentityID, t.RdRowID, t.ViewF3ID, t.iRow
-              FROM IM_tmpEntryItem t WHERE IFNULL(IsTemp, 0) AND t.SessionID = MRowID AND t.IsDel = 0) q
-      LEFT JOIN CL_tblItemList c ON c.ItemID = q.ItemID LEFT JOIN CL_tblItemLot l ON l.LotID = q.LotID
-     ORDER BY q.iRow;
+    SET @IM_arg = MRowID;
+    SET @IM_sql = CONCAT('SELECT q.RowID, q.MRowID, q.SOMRowID, q.MPMRowID, q.MOMRowID, q.EOMRowID, q.IRSRowID, q.SODRowID, q.ItemID, q.ColorID, ',
+        'q.SizeID, q.AbcID, q.LotID, q.QtyUM1, q.QtyUM2, q.QtyUM3, q.CostAmt, q.StoreID, q.LocalID, q.IvmAcctID, q.OffAcctID, q.ProjID, q.JobID, ',
+        'q.CostID, q.MachineID, q.SpotID, q.Remark1, q.Remark2, q.IsFixed, q.IsImp, q.IsScale, q.IdentityID, q.RdRowID, q.ViewF3ID, q.iRow, ',
+        'IFNULL(l.LotNo, '''') AS LotNo, IF(q.QtyUM1 = 0, 0, q.CostAmt / q.QtyUM1) AS CostUM1, IF(q.QtyUM2 = 0, 0, q.CostAmt / q.QtyUM2) AS CostUM2, ',
+        'IFNULL(c.ItemName1, '''') AS ItemName1, IFNULL(c.UMID1, '''') AS UMID1, IFNULL(c.UMID2, '''') AS UMID2, IFNULL(c.UMID3, '''') AS UMID3, ',
+        'IFNULL(c.Factor1, 1) AS Factor1, IFNULL(c.Factor3, 1) AS Factor3, c.iDecUM1, c.iDecUM2, c.iDecUM3, IFNULL(c.IsLotSeri, 0) AS IsLotSeri, ',
+        '0 AS iLocked, '''' AS RSID FROM ', IF(IFNULL(IsTemp, 0), 'IM_tmpEntryItem', 'IM_tblEntryItem'), ' q ',
+        'LEFT JOIN CL_tblItemList c ON c.ItemID = q.ItemID LEFT JOIN CL_tblItemLot l ON l.LotID = q.LotID ',
+        IF(IFNULL(IsTemp, 0), 'WHERE q.SessionID = ? AND q.IsDel = 0', 'WHERE q.MRowID = ?'), ' ORDER BY q.iRow');
+    PREPARE IM_stmt FROM @IM_sql;
+    EXECUTE IM_stmt USING @IM_arg;
+    DEALLOCATE PREPARE IM_stmt;
 END //
 
 DELIMITER ;

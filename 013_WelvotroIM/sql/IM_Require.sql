@@ -231,18 +231,61 @@ CREATE PROCEDURE IM_spRequireItem_RPI(IN SessionID VARCHAR(20), IN TransID VARCH
 BEGIN CALL IM_spRequireItem_GPO(SessionID, IsLoad); END //
 CREATE PROCEDURE IM_spRequireItem_SPT(IN SessionID VARCHAR(20), IN TransID VARCHAR(10), IN IsLoad BOOLEAN)
 BEGIN CALL IM_spRequireItem_GPO(SessionID, IsLoad); END //
+-- The production and outsourcing orders' lines (IsLoad 0), of the orders ticked under SessionID, as MM's screens write them: Kind ME
+-- the materials to issue (MM_tblOrderM), MI what each order holds of a material (issued, less taken back and used by its receipts),
+-- MF the products (MM_tblOrderF, no scrap). IsLoad 1: those kept.
+CREATE PROCEDURE IM_spRequireItem_GMO(IN SessionID VARCHAR(20), IN Kind VARCHAR(2), IN IsLoad BOOLEAN)
+BEGIN
+    IF IFNULL(IsLoad, 0) THEN CALL IM_spRequireItem_Pick(SessionID, 'MO');
+    ELSE
+        SELECT q.mRowID, q.SODRowID AS dRowID, o.OrderID AS DocumentID, q.SOMRowID, q.MPMRowID, q.SODRowID, q.ItemID,
+               IFNULL(c.ItemName1, '') AS ItemName1, q.ColorID, q.SizeID, q.AbcID, q.StoreID, IFNULL(c.UMID1, '') AS UMID1,
+               IFNULL(c.UMID2, '') AS UMID2, q.QtyUM1, IF(Kind = 'MI', CAST(q.QtyUM1 * IFNULL(NULLIF(c.Factor1, 0), 1) AS DECIMAL(18,4)), q.QtyUM2) AS QtyUM2,
+               CAST(0 AS DECIMAL(18,4)) AS QtyUM3
+          FROM (SELECT m.MRowID AS mRowID, m.SOMRowID, m.MPMRowID, m.SODRowID, m.MItemID AS ItemID, m.MColorID AS ColorID, m.MSizeID AS SizeID,
+                       m.MAbcID AS AbcID, m.StoreID, m.QtyUM1, m.QtyUM2, m.iRow
+                  FROM MM_tblOrderM m WHERE Kind = 'ME'
+                UNION ALL
+                SELECT f.MRowID, f.SOMRowID, f.MPMRowID, f.SODRowID, f.FItemID, f.FColorID, f.FSizeID, f.AbcID, f.StoreID, f.QtyUM1, f.QtyUM2, f.iRow
+                  FROM MM_tblOrderF f WHERE Kind = 'MF' AND f.IsScrap = 0
+                UNION ALL
+                SELECT b.MOMRowID, '', '', '', b.ItemID, b.ColorID, b.SizeID, '', '',
+                       SUM(b.QtyUM1) - (SELECT IFNULL(SUM(u.QtyUM1), 0) FROM MM_tblProductM u WHERE u.MOMRowID = b.MOMRowID
+                                           AND u.MItemID = b.ItemID AND u.MColorID = b.ColorID AND u.MSizeID = b.SizeID), 0, 0
+                  FROM MM_vwMoveBal b
+                 WHERE Kind = 'MI' AND b.MOMRowID IN (SELECT s.MRowID FROM CZ_tblSelectedList s WHERE s.SessionID = SessionID)
+                 GROUP BY b.MOMRowID, b.ItemID, b.ColorID, b.SizeID) q
+          JOIN MM_tblOrder o ON o.MRowID = q.mRowID LEFT JOIN CL_tblItemList c ON c.ItemID = q.ItemID
+         WHERE q.QtyUM1 > 0 AND q.mRowID IN (SELECT s.MRowID FROM CZ_tblSelectedList s WHERE s.SessionID = SessionID)
+         ORDER BY o.OrderID, q.iRow, q.ItemID;
+    END IF;
+END //
 CREATE PROCEDURE IM_spRequireItem_SME(IN SessionID VARCHAR(20), IN TransID VARCHAR(10), IN TransRQ VARCHAR(10), IN IsLoad BOOLEAN)
-BEGIN CALL IM_spRequireItem_Pick(SessionID, 'MO'); END //
+BEGIN CALL IM_spRequireItem_GMO(SessionID, 'ME', IsLoad); END //
 CREATE PROCEDURE IM_spRequireItem_RMI(IN SessionID VARCHAR(20), IN TransID VARCHAR(10), IN TransRQ VARCHAR(10), IN IsLoad BOOLEAN)
-BEGIN CALL IM_spRequireItem_Pick(SessionID, 'MO'); END //
+BEGIN CALL IM_spRequireItem_GMO(SessionID, 'MI', IsLoad); END //
 CREATE PROCEDURE IM_spRequireItem_RMF(IN SessionID VARCHAR(20), IN TransID VARCHAR(10), IN TransRQ VARCHAR(10), IN IsLoad BOOLEAN)
-BEGIN CALL IM_spRequireItem_Pick(SessionID, 'MO'); END //
+BEGIN CALL IM_spRequireItem_GMO(SessionID, 'MF', IsLoad); END //
+-- An outsourcing order's products, returned to its processor (OT, as OM's return takes them).
 CREATE PROCEDURE IM_spRequireItem_SOT(IN SessionID VARCHAR(20), IN TransID VARCHAR(10), IN IsLoad BOOLEAN)
-BEGIN CALL IM_spRequireItem_Pick(SessionID, 'MO'); END //
+BEGIN CALL IM_spRequireItem_GMO(SessionID, 'MF', IsLoad); END //
 CREATE PROCEDURE IM_spRequireItem_CMO(IN TransID VARCHAR(10), IN SessionID VARCHAR(20))
 BEGIN CALL IM_spRequireItem_Pick(SessionID, 'MO'); END //
+-- The equipment orders' part lines (EM_tblDocItem of EO, as EM's result takes them) of the orders ticked under SessionID (IsLoad 0);
+-- IsLoad 1: those kept.
 CREATE PROCEDURE IM_spRequireItem_SEO(IN SessionID VARCHAR(20), IN TransID VARCHAR(10), IN IsLoad BOOLEAN)
-BEGIN CALL IM_spRequireItem_Pick(SessionID, 'EO'); END //
+BEGIN
+    IF IFNULL(IsLoad, 0) THEN CALL IM_spRequireItem_Pick(SessionID, 'EO');
+    ELSE
+        SELECT i.MRowID AS mRowID, '' AS dRowID, o.OrderID AS DocumentID, i.ItemID, IFNULL(c.ItemName1, '') AS ItemName1, i.ColorID, i.SizeID,
+               '' AS AbcID, IFNULL(c.StoreID, '') AS StoreID, IFNULL(c.UMID1, '') AS UMID1, IFNULL(c.UMID2, '') AS UMID2, i.QtyUM1,
+               CAST(i.QtyUM1 * IFNULL(NULLIF(c.Factor1, 0), 1) AS DECIMAL(18,4)) AS QtyUM2, CAST(0 AS DECIMAL(18,4)) AS QtyUM3
+          FROM EM_tblDocItem i JOIN EM_tblOrder o ON o.MRowID = i.MRowID LEFT JOIN CL_tblItemList c ON c.ItemID = i.ItemID
+         WHERE i.Kind = 'EO' AND i.SessionID = '' AND i.ItemID <> ''
+           AND i.MRowID IN (SELECT s.MRowID FROM CZ_tblSelectedList s WHERE s.SessionID = SessionID)
+         ORDER BY o.OrderID, i.iRow, i.RowID;
+    END IF;
+END //
 CREATE PROCEDURE IM_spRequireItem_OSS(IN SessionID VARCHAR(20), IN TransID VARCHAR(10), IN IsLoad BOOLEAN)
 BEGIN CALL IM_spRequireItem_GPO(SessionID, IsLoad); END //
 

@@ -810,3 +810,19 @@ INSERT INTO AP_tblFindBar (FindID, DataFind, DataField, DataType, DataCaption1, 
 ('IML', 'StoreID', 'StoreID', 4, N'Kho', 'Store', 'Like', 2),
 ('IEV', 'PeriodID', 'PeriodID', 4, N'Kỳ', 'Period', 'Like', 1),
 ('IEV', 'BranchID', 'BranchID', 4, N'Chi nhánh', 'Branch', 'Like', 2);
+
+-- The requisitions' pickers of production and outsourcing orders (G + MO, OO) and equipment orders (GEO), and their lines (MO2IS, ...):
+-- as the purchase orders' (GPO, PO2IR), an equipment order by its department.
+INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly, IsCount, IsFilterRow, IsGroupPanel, IsShowFooter) VALUES
+(N'GMO', N'Lệnh sản xuất', 1, 1, 1, 0, 1), (N'GOO', N'Đơn đặt hàng gia công', 1, 1, 1, 0, 1), (N'GEO', N'Lệnh bảo trì', 1, 1, 1, 0, 1),
+(N'MO2IS', N'Chọn dòng', 0, 0, 0, 0, 1), (N'MO2IR', N'Chọn dòng', 0, 0, 0, 0, 1), (N'OO2IS', N'Chọn dòng', 0, 0, 0, 0, 1),
+(N'OO2IR', N'Chọn dòng', 0, 0, 0, 0, 1), (N'EO2IS', N'Chọn dòng', 0, 0, 0, 0, 1), (N'EO2IR', N'Chọn dòng', 0, 0, 0, 0, 1);
+INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex, IsSum, IsAllowEdit, IsVisible)
+SELECT g.GridID, IF(g.GridID = 'GEO' AND c.ColName = 'ObjectID', 'DepartID', c.ColName), IF(g.GridID = 'GEO' AND c.ColName = 'ObjectID', 'DepartID', c.ColField),
+       IF(g.GridID = 'GEO' AND c.ColName = 'ObjectID', N'Bộ phận', c.GridCaption), c.ColWidth, c.ColType, c.ColEditor, c.ColFormat, c.ColIndex,
+       c.IsSum, c.IsAllowEdit, c.IsVisible
+  FROM AP_tblGridColu c
+  JOIN (SELECT 'GMO' AS GridID, 'GPO' AS Source UNION ALL SELECT 'GOO', 'GPO' UNION ALL SELECT 'GEO', 'GPO' UNION ALL SELECT 'MO2IS', 'PO2IR'
+        UNION ALL SELECT 'MO2IR', 'PO2IR' UNION ALL SELECT 'OO2IS', 'PO2IR' UNION ALL SELECT 'OO2IR', 'PO2IR' UNION ALL SELECT 'EO2IS', 'PO2IR'
+        UNION ALL SELECT 'EO2IR', 'PO2IR') g ON g.Source = c.GridID
+ WHERE NOT (g.GridID = 'GEO' AND c.ColName = 'ObjectName1');
