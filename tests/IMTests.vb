@@ -6,7 +6,7 @@ Imports Welvotro.IM
 ' their adjustment lines, the average cost goes into the lines going out.
 <Collection("Program")>
 Public Class IMTests
-    Private Const Item = "T9IMI", S1 = "T9MK1", S2 = "T9MK2", Acct = "T9M152"
+    Private Const Item = "T9IMI", Item2 = "T9IMB", S1 = "T9MK1", S2 = "T9MK2", Acct = "T9M152"
 
     Private Shared Sub Exec(sql As String)
         With JS_SVR
@@ -27,18 +27,20 @@ Public Class IMTests
     End Function
 
     Private Shared Sub Clear()
-        Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1, UMID1, Factor1, iItem) VALUES ('" & Item & "', 'Hàng chuyển thử', 'KG', 1, 1)")
+        Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1, UMID1, UMID2, Factor1, iItem) VALUES ('" & Item & "', 'Hàng chuyển thử', 'KG', '', 1, 1), " &
+             "('" & Item2 & "', 'Hàng thùng thử', 'KG', 'KG', 1, 1)")
         Exec("INSERT IGNORE INTO CL_tblItemUM (UMID, UMName1) VALUES ('KG', 'Ki lô gam')")
         Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('" & Acct & "', 'Kho thử', 0)")
         Exec("INSERT IGNORE INTO CL_tblStoreList (StoreID, StoreName1) VALUES ('" & S1 & "', 'Kho một'), ('" & S2 & "', 'Kho hai')")
         Exec("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, IsCustomer) VALUES ('T9MO', 'Đối tượng thử', 1)")
         Exec("INSERT IGNORE INTO CL_tblItemIEMode (IEModeID, IEModeName1, iIEMode, TransID) VALUES ('T9MIT', 'Chuyển thử', 3, 'IT'), ('T9MIN', 'Nhận thử', 3, 'IN')")
         For Each t In {"IM_tblEntry", "IM_tblMove", "IM_tblAlter", "IM_tblRequire", "IM_tblRecord", "IM_tblMaster", "GA_tblEntry"}
-            Exec("DELETE FROM " & t & " WHERE MRowID IN (SELECT MRowID FROM IM_tblEntryItem WHERE ItemID = '" & Item & "' UNION " &
+            Exec("DELETE FROM " & t & " WHERE MRowID IN (SELECT MRowID FROM IM_tblEntryItem WHERE ItemID IN ('" & Item & "', '" & Item2 & "') UNION " &
                  "SELECT MRowID FROM IM_tblRequireItem WHERE ItemID = '" & Item & "' UNION SELECT MRowID FROM IM_tblRecordItem WHERE ItemID = '" & Item & "' UNION " &
                  "SELECT MRowID FROM IM_tblMasterItem WHERE ItemID = '" & Item & "')")
         Next
         Exec("DELETE FROM SM_tblOrder WHERE MRowID = 'T9MSO'") : Exec("DELETE FROM PM_tblOrder WHERE MRowID = 'T9MPO'")
+        Exec("DELETE FROM IM_tblEntryItem WHERE ItemID = '" & Item2 & "'")
         For Each t In {"IM_tblEntryItem", "IM_tblMoveItem", "IM_tblRequireItem", "IM_tblRecordItem", "SM_tblOrderItem", "PM_tblOrderItem", "IM_tblSafetyStockItem", "IM_tblMasterItem", "IM_tblEvaluteItem"}
             Exec("DELETE FROM " & t & " WHERE ItemID = '" & Item & "'")
         Next
@@ -789,10 +791,8 @@ Public Class IMTests
     <Fact>
     Public Sub Receipt_TypedOnItsScreen_SavesOnlyItsItemLinesWithTheirSecondUnit()
         Clear()
-        Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1, UMID1, UMID2, Factor1, iItem) VALUES ('T9IMB', 'Hàng thùng thử', 'KG', 'KG', 1, 1)")
         Exec("INSERT IGNORE INTO CL_tblItemIEMode (IEModeID, IEModeName1, iIEMode, TransID, OffAcctID) VALUES ('T9MII', 'Nhập thử', 1, 'II', '" & Acct & "')")
         Dim docs = "SELECT MRowID FROM GA_tblEntry WHERE Memo1 = 'Nhập hai dòng thử'"
-        Exec("DELETE FROM IM_tblEntryItem WHERE MRowID IN (" & docs & ")") : Exec("DELETE FROM GA_tblEntry WHERE Memo1 = 'Nhập hai dòng thử'")
         Dim screen = Session.Open("II")
         Session.Press(screen, "btnAdd")
         Session.Enter(screen, "slkIEmodeID", "T9MII")
@@ -802,7 +802,7 @@ Public Class IMTests
         GetType(DevExpress.XtraGrid.Views.Base.BaseView).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lines, {EventArgs.Empty})
         For Each line In {(0, 12D, 240000D), (1, 7D, 150000D)}
             lines.FocusedRowHandle = line.Item1
-            For Each cell In {("ItemID", CObj("T9IMB")), ("StoreID", S1), ("IvmAcctID", Acct), ("QtyUM1", line.Item2), ("CostUM1", line.Item3)}
+            For Each cell In {("ItemID", CObj(Item2)), ("StoreID", S2), ("IvmAcctID", Acct), ("QtyUM1", line.Item2), ("CostUM1", line.Item3)}
                 lines.SetRowCellValue(line.Item1, cell.Item1, cell.Item2)
             Next
         Next
@@ -813,5 +813,29 @@ Public Class IMTests
         Assert.Equal(1, CType(screen, JS_Form).iStatus)
         Assert.Equal({"12 12 2880000", "7 7 1050000"}, Rows("SELECT CONCAT(CAST(QtyUM1 AS SIGNED), ' ', CAST(QtyUM2 AS SIGNED), ' ', CAST(CostAmt AS SIGNED)) " &
                                                              "FROM IM_tblEntryItem WHERE MRowID IN (" & docs & ") ORDER BY iRow"))
+    End Sub
+
+    ' The count's adjustment (IE/II's picker IM_frmInsideIST): by each identity code counted (1), by each item counted as a whole (2), or
+    ' every item the store holds (9), where one not counted comes to 0.
+    <Fact>
+    Public Sub CountAdjustment_OptionsAdjustByIdentityCodeByItemOrEveryItemOfTheStore()
+        Clear()
+        For Each held In {("T9MID1", 6D), ("T9MID2", 4D), ("", 3D)}
+            Dim doc = CStr(Stock("II", S2, held.Item2, held.Item2 * 100, Today.AddDays(-1)).ListPosition()("MRowID"))
+            Exec("UPDATE IM_tblEntryItem SET IdentityID = '" & held.Item1 & "'" & If(held.Item1 = "", ", ItemID = '" & Item2 & "'", "") & " WHERE MRowID = '" & doc & "'")
+        Next
+        Dim rec As New IM_clsRecord With {.iSave = 2, .SessionID = JS_Funs.JS_NewID}
+        rec.ListLoad(" WHERE (1=0)")
+        rec.ListAdd()("StoreID") = S2
+        rec.ItemLoad(True)
+        For Each counted In {"T9MID1", "T9MID2"}
+            Dim line = rec.ItemNew()
+            line("ItemID") = Item : line("StoreID") = S2 : line("IdentityID") = counted : line("QtyUM1") = 5D
+        Next
+        Assert.True(rec.ItemSave() AndAlso rec.ListSave())
+        Dim adjust = Function(iAdj As Integer) Report("IM_spInsideItem_IST", {"ItemID", "IdentityID", "QtyUM1", "CostAmt", "IsInput"}, S2, Today, 0, iAdj, False, "T9M").OrderBy(Function(l) l)
+        Assert.Equal({Item & " T9MID1 1 100 0", Item & " T9MID2 1 100 1"}, adjust(1))
+        Assert.Empty(adjust(2))
+        Assert.Equal({Item2 & "  3 300 0"}, adjust(9))
     End Sub
 End Class

@@ -141,7 +141,7 @@ BEGIN
     SELECT LEFT(REPLACE(UUID(), '-', ''), 20) AS RowID, '' AS MRowID, '' AS SOMRowID, '' AS MPMRowID, '' AS MOMRowID, '' AS EOMRowID,
            '' AS IRSRowID, '' AS SODRowID, b.ItemID, b.ColorID, b.SizeID, b.AbcID, b.LotID, b.QtyUM1, b.QtyUM2, b.QtyUM3, b.CostAmt, b.StoreID,
            '' AS LocalID, b.IvmAcctID, '' AS OffAcctID, '' AS ProjID, '' AS JobID, '' AS CostID, '' AS MachineID, '' AS SpotID, '' AS Remark1,
-           '' AS Remark2, FALSE AS IsFixed, FALSE AS IsImp, FALSE AS IsScale, '' AS IdentityID, '' AS RdRowID, '' AS ViewF3ID, b.IsInput,
+           '' AS Remark2, FALSE AS IsFixed, FALSE AS IsImp, FALSE AS IsScale, b.IdentityID, '' AS RdRowID, '' AS ViewF3ID, b.IsInput,
            0 AS iRow, IFNULL(l.LotNo, '') AS LotNo, IF(b.QtyUM1 = 0, 0, b.CostAmt / b.QtyUM1) AS CostUM1,
            IF(b.QtyUM2 = 0, 0, b.CostAmt / b.QtyUM2) AS CostUM2, IFNULL(c.ItemName1, '') AS ItemName1, IFNULL(c.UMID1, '') AS UMID1,
            IFNULL(c.UMID2, '') AS UMID2, IFNULL(c.UMID3, '') AS UMID3, IFNULL(c.Factor1, 1) AS Factor1, IFNULL(c.Factor3, 1) AS Factor3,
@@ -158,7 +158,7 @@ BEGIN
     CALL IM_spViewBal(StoreID, Date2, iData);
     DROP TEMPORARY TABLE IF EXISTS IM_ttLines;
     CREATE TEMPORARY TABLE IM_ttLines AS
-    SELECT b.*, FALSE AS IsInput FROM IM_ttBal b WHERE b.QtyUM1 = 0 AND b.CostAmt <> 0;
+    SELECT b.*, '' AS IdentityID, FALSE AS IsInput FROM IM_ttBal b WHERE b.QtyUM1 = 0 AND b.CostAmt <> 0;
     CALL IM_spViewBal_Out();
 END //
 
@@ -170,36 +170,45 @@ BEGIN
     DROP TEMPORARY TABLE IF EXISTS IM_ttLines;
     CREATE TEMPORARY TABLE IM_ttLines AS
     SELECT b.ItemID, b.ColorID, b.SizeID, b.AbcID, b.LotID, b.StoreID, b.IvmAcctID, ABS(b.QtyUM1) AS QtyUM1, ABS(b.QtyUM2) AS QtyUM2,
-           ABS(b.QtyUM3) AS QtyUM3, ABS(b.CostAmt) AS CostAmt, b.QtyUM1 < 0 AS IsInput
+           ABS(b.QtyUM3) AS QtyUM3, ABS(b.CostAmt) AS CostAmt, '' AS IdentityID, b.QtyUM1 < 0 AS IsInput
       FROM IM_ttBal b
      WHERE CASE IFNULL(iQtyUM, 1) WHEN 2 THEN b.QtyUM2 WHEN 3 THEN b.QtyUM3 ELSE b.QtyUM1 END BETWEEN IFNULL(QtyVal1, 0) AND IFNULL(QtyVal2, 0)
        AND (b.QtyUM1 <> 0 OR b.CostAmt <> 0);
     CALL IM_spViewBal_Out();
 END //
 
--- Lines that bring the books to the latest count (IST) of store StoreID up to Date2: iAdj 1 the shortages (out), 2 the surpluses (in),
--- 9 both. IsNoneAmt: the lines carry no value.
+-- Lines that bring the books to the latest count (IST) of store StoreID up to Date2: iAdj 1 each identity code counted (IdentityID of
+-- the count's lines), 2 each item counted as a whole (its identity codes together), 9 every item the store holds (one not counted comes
+-- to 0). IsNoneAmt: the lines carry no value.
 CREATE PROCEDURE IM_spInsideItem_IST(IN StoreID VARCHAR(50), IN Date2 DATETIME, IN iData TINYINT, IN iAdj TINYINT, IN IsNoneAmt BOOLEAN,
     IN OutputName VARCHAR(100))
 BEGIN
+    DECLARE vAdj TINYINT DEFAULT IFNULL(iAdj, 9);
     DECLARE vRec VARCHAR(20) DEFAULT (SELECT e.MRowID FROM GA_tblEntry e JOIN IM_tblRecord r ON r.MRowID = e.MRowID
                                         WHERE r.StoreID = StoreID AND e.DocumentDate <= DATE(IFNULL(Date2, NOW()))
                                         ORDER BY e.DocumentDate DESC, e.EntryTime DESC LIMIT 1);
-    CALL IM_spViewBal(StoreID, Date2, iData);
     DROP TEMPORARY TABLE IF EXISTS IM_ttLines;
     CREATE TEMPORARY TABLE IM_ttLines AS
-    SELECT d.ItemID, d.ColorID, d.SizeID, d.AbcID, d.LotID, StoreID AS StoreID, d.IvmAcctID, ABS(d.Dif) AS QtyUM1,
+    SELECT d.ItemID, d.ColorID, d.SizeID, d.AbcID, d.LotID, d.IdentityID, StoreID AS StoreID, d.IvmAcctID, ABS(d.Dif) AS QtyUM1,
            CAST(0 AS DECIMAL(18,4)) AS QtyUM2, CAST(0 AS DECIMAL(18,4)) AS QtyUM3,
            IF(IFNULL(IsNoneAmt, 0) OR d.BalQty = 0, 0, ROUND(ABS(d.Dif) * d.BalAmt / d.BalQty, 2)) AS CostAmt, d.Dif > 0 AS IsInput
-      FROM (SELECT k.ItemID, k.ColorID, k.SizeID, k.AbcID, k.LotID, MAX(k.IvmAcctID) AS IvmAcctID, SUM(k.Cnt) - SUM(k.BalQty) AS Dif, SUM(k.BalQty) AS BalQty,
-                   SUM(k.BalAmt) AS BalAmt
-              FROM (SELECT r.ItemID, r.ColorID, r.SizeID, r.AbcID, r.LotID, r.IvmAcctID, r.QtyUM1 AS Cnt, 0 AS BalQty, 0 AS BalAmt
-                      FROM IM_tblRecordItem r WHERE r.MRowID = vRec
+      FROM (SELECT k.ItemID, k.ColorID, k.SizeID, k.AbcID, k.LotID, k.IdentityID, MAX(k.IvmAcctID) AS IvmAcctID, SUM(k.Cnt) - SUM(k.BalQty) AS Dif,
+                   SUM(k.BalQty) AS BalQty, SUM(k.BalAmt) AS BalAmt
+              FROM (SELECT r.ItemID, r.ColorID, r.SizeID, r.AbcID, r.LotID, IF(vAdj = 1, r.IdentityID, '') AS IdentityID, r.IvmAcctID,
+                           r.QtyUM1 AS Cnt, 0 AS BalQty, 0 AS BalAmt
+                      FROM IM_tblRecordItem r WHERE r.MRowID = vRec AND (vAdj <> 1 OR r.IdentityID <> '')
                     UNION ALL
-                    SELECT b.ItemID, b.ColorID, b.SizeID, b.AbcID, b.LotID, b.IvmAcctID, 0, b.QtyUM1, b.CostAmt FROM IM_ttBal b
-                     WHERE EXISTS (SELECT 1 FROM IM_tblRecordItem r WHERE r.MRowID = vRec AND r.ItemID = b.ItemID)) k
-             GROUP BY k.ItemID, k.ColorID, k.SizeID, k.AbcID, k.LotID) d
-     WHERE d.Dif <> 0 AND (IFNULL(iAdj, 9) = 9 OR (iAdj = 1 AND d.Dif < 0) OR (iAdj = 2 AND d.Dif > 0));
+                    SELECT i.ItemID, i.ColorID, i.SizeID, i.AbcID, i.LotID, IF(vAdj = 1, i.IdentityID, ''), i.IvmAcctID, 0,
+                           IF(i.IsInput, 1, -1) * i.QtyUM1, IF(i.IsInput, 1, -1) * i.CostAmt
+                      FROM IM_tblEntryItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID
+                     WHERE e.DocumentDate <= DATE(IFNULL(Date2, NOW())) AND e.iData IN (1, IFNULL(iData, e.iData)) AND i.StoreID = StoreID
+                       AND CASE vAdj WHEN 1 THEN EXISTS (SELECT 1 FROM IM_tblRecordItem r WHERE r.MRowID = vRec AND r.IdentityID <> ''
+                                                            AND r.IdentityID = i.IdentityID)
+                                     WHEN 2 THEN EXISTS (SELECT 1 FROM IM_tblRecordItem r WHERE r.MRowID = vRec AND r.ItemID = i.ItemID
+                                                            AND r.ColorID = i.ColorID AND r.SizeID = i.SizeID)
+                                     ELSE vRec IS NOT NULL END) k
+             GROUP BY k.ItemID, k.ColorID, k.SizeID, k.AbcID, k.LotID, k.IdentityID) d
+     WHERE d.Dif <> 0;
     CALL IM_spViewBal_Out();
 END //
 
