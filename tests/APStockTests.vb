@@ -123,7 +123,9 @@ Public Class APStockTests
                                       Session.Press(f, "btnEdit")
                                   End Sub, Sub() LotButton(lines))
         Assert.Equal("T9-LOT1", lines.GetRowCellValue(0, "LotNo"))
-        Session.Press(screen, "btnSave")
+        Using Session.Answer(DialogResult.Cancel)
+            Session.Press(screen, "btnSave")
+        End Using
         Assert.Equal({"12", "9 " & Lot & " " & Store, "4"}, Rows("SELECT CONCAT(CAST(QtyUM1 AS SIGNED), IF(QtyUM1 = 9, CONCAT(' ', LotID, ' ', StoreID), '')) FROM IM_tblEntryItem WHERE ItemID = '" & Item & "' ORDER BY QtyUM1 DESC"))
     End Sub
 
@@ -160,7 +162,9 @@ Public Class APStockTests
     Public Sub ItemCard_FromASavedReceiptsInfoMenu_PrintsTheTickedLineAsManyTimesAsAsked()
         Clear()
         Dim screen = NewDoc("II", 12D)
-        Session.Press(screen, "btnSave")
+        Using Session.Answer(DialogResult.Cancel)
+            Session.Press(screen, "btnSave")
+        End Using
         Dim info = Session.Find(Of JS_Button)(screen, "btnPrint").MenuStrip.Items("mnuInfo")
         OnDialog(Of AP_frmItemCard)(Sub(f)
                                         Dim grid = Session.Find(Of GridView)(f, "dgvItem")
@@ -236,7 +240,9 @@ Public Class APStockTests
         OnDialog(Of AP_frmShowData)(Sub(f) shown = f.Data, Sub() Session.Press(screen, "btnSave"))
         Assert.Equal(-3D, CDec(shown.Rows.Cast(Of DataRow).Single()("QtyEnd")))
         Session.Find(Of GridView)(screen, "dgvItem").SetRowCellValue(0, "QtyUM1", 12D)
-        Session.Press(screen, "btnSave")
+        Using Session.Answer(DialogResult.Cancel)
+            Session.Press(screen, "btnSave")
+        End Using
         Assert.Equal({"12", "12"}, Rows("SELECT CAST(QtyUM1 AS SIGNED) FROM IM_tblEntryItem WHERE ItemID = '" & Item & "'"))
     End Sub
 

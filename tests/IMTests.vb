@@ -647,7 +647,7 @@ Public Class IMTests
     <InlineData("IM13")> <InlineData("IM14")> <InlineData("IM15")> <InlineData("IM19")> <InlineData("IM20")> <InlineData("IM25")>
     <InlineData("IM27")> <InlineData("IM29")> <InlineData("IM42")> <InlineData("IM43")> <InlineData("IM44")> <InlineData("IM45")>
     <InlineData("IM71")> <InlineData("IM73")> <InlineData("IM74")> <InlineData("IM77")> <InlineData("IM82")> <InlineData("IM83")>
-    <InlineData("IM84")> <InlineData("IM85")> <InlineData("IM88")> <InlineData("IM92")> <InlineData("IM94")>
+    <InlineData("IM84")> <InlineData("IM85")> <InlineData("IM88")> <InlineData("IM92")> <InlineData("IM94")> <InlineData("IM28")>
     Public Sub Report_PrintPreviewsItsRows(code As String)
         Clear()
         Stock("II", S1, 10D, 1000D, Today)
@@ -665,7 +665,7 @@ Public Class IMTests
                 Exec("DELETE FROM IM_tblSafetyStock WHERE MRowID = 'T9MSL'")
                 Exec("INSERT INTO IM_tblSafetyStock (MRowID, MenuID, Date1, Date2) VALUES ('T9MSL', 'IML', CURDATE() - INTERVAL 1 YEAR, CURDATE() + INTERVAL 1 YEAR)")
                 Exec("INSERT INTO IM_tblSafetyStockItem (MRowID, ItemID, MinQty, MaxQty) VALUES ('T9MSL', '" & Item & "', 12, 15)")
-            Case "IM27"
+            Case "IM27", "IM28"
                 Dim rec As New IM_clsRecord With {.iSave = 2, .SessionID = JS_Funs.JS_NewID}
                 rec.ListLoad(" WHERE (1=0)")
                 rec.ListAdd()("StoreID") = S1
@@ -694,6 +694,90 @@ Public Class IMTests
             Session.Press(If(code = "IM88", Session.Find(Of Control)(screen, "JS_ActionBar1"), screen), "btnPrint")
         End Using
         Assert.Contains(Session.Printed(screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single()), Function(l) l.Split(" "c).Contains(If(code = "IM88", CStr(doc("DocumentID")), Item)))
+    End Sub
+
+    ' Each document's Print as its screen offers it, on the document focused in its list: the layout chosen in the print dialog
+    ' (IM_prtVoucher; the confirmations and the plan print straight) previews its template over the rows the print procedure wrote,
+    ' the document's number above the line of its item; IM78 prints the identity code's label on the template SS's setup names.
+    <Theory>
+    <InlineData("II", "II")> <InlineData("IE", "IE")> <InlineData("IE", "InvIT")> <InlineData("IA", "IA")> <InlineData("IT", "IT")>
+    <InlineData("IX", "IX")> <InlineData("IN", "IN")> <InlineData("IS", "IS")> <InlineData("IR", "IR")> <InlineData("IST", "IST")>
+    <InlineData("ID", "ID")> <InlineData("IU", "IU")> <InlineData("IP", "IP")> <InlineData("IM78", "SSB")>
+    Public Sub Document_PrintPreviewsItsNumberAboveItsLines(code As String, layout As String)
+        Clear()
+        Stock("II", S1, 10D, 1000D, Today)
+        Dim doc = CStr(Stock("IE", S1, 4D, 400D, Today).ListPosition()("MRowID")), number = "T9MDOC"
+        Select Case code
+            Case "II" : doc = CStr(Stock("II", S1, 3D, 300D, Today).ListPosition()("MRowID"))
+            Case "IT", "IX", "IN" : doc = CStr(Move(code, S1, S2, 2D).ListPosition()("MRowID"))
+            Case "IA"
+                Dim adj As New IM_clsAlter With {.Trans = New JS_clsTrans With {.TransID = "IA"}, .iSave = 2, .SessionID = JS_Funs.JS_NewID}
+                adj.ListLoad(" WHERE (1=0)") : adj.ListAdd() : adj.ItemLoad(True)
+                Dim line = adj.ItemNew(True)
+                line("ItemID") = Item : line("StoreID") = S2 : line("IvmAcctID") = Acct : line("QtyUM1") = 3D
+                Assert.True(adj.ItemSave() AndAlso adj.ListSave())
+                doc = CStr(adj.ListPosition()("MRowID"))
+            Case "IS", "IR"
+                Dim rs As New IM_clsRequire With {.Trans = New JS_clsTrans With {.TransID = code}, .iSave = 2, .SessionID = JS_Funs.JS_NewID}
+                rs.ListLoad(" WHERE (1=0)") : rs.ListAdd() : rs.ItemLoad(True)
+                Dim line = rs.ItemNew()
+                line("ItemID") = Item : line("StoreID") = S1 : line("QtyUM1") = 6D
+                Assert.True(rs.ItemSave() AndAlso rs.ListSave())
+                doc = CStr(rs.ListPosition()("MRowID"))
+            Case "IST"
+                Dim rec As New IM_clsRecord With {.iSave = 2, .SessionID = JS_Funs.JS_NewID}
+                rec.ListLoad(" WHERE (1=0)") : rec.ListAdd()("StoreID") = S1 : rec.ItemLoad(True)
+                Dim line = rec.ItemNew()
+                line("ItemID") = Item : line("StoreID") = S1 : line("QtyUM1") = 7D
+                Assert.True(rec.ItemSave() AndAlso rec.ListSave())
+                doc = CStr(rec.ListPosition()("MRowID"))
+            Case "ID", "IU"
+                Exec("DELETE FROM IM_tblConfirmItem WHERE MRowID = 'T9MCF'") : Exec("DELETE FROM IM_tblConfirm WHERE MRowID = 'T9MCF'")
+                Exec("INSERT INTO IM_tblConfirm (MRowID, EntryID, EntryDate, TransID, TransIV, StoreID, BranchID) VALUES ('T9MCF', '" & number & "', CURDATE(), '" & code & "', 'IE', '" & S1 & "', '" & JS_BranchID & "')")
+                Exec("INSERT INTO IM_tblConfirmItem (RowID, MRowID, IVmRowID, IVDRowID, StoreID, QtyUM1) SELECT 'T9MCF1', 'T9MCF', MRowID, RowID, StoreID, 4 FROM IM_tblEntryItem WHERE MRowID = '" & doc & "'")
+                doc = "T9MCF"
+            Case "IP"
+                Exec("DELETE FROM IM_tblMaster WHERE MRowID = 'T9MIP'")
+                Exec("INSERT INTO IM_tblMaster (MRowID, MasterID, MasterDate, BranchID, TransID) VALUES ('T9MIP', '" & number & "', CURDATE(), '" & JS_BranchID & "', 'IP')")
+                Exec("INSERT INTO IM_tblMasterItem (RowID, MRowID, ItemID, StoreID, QtyUM1) VALUES ('T9MIP1', 'T9MIP', '" & Item & "', '" & S1 & "', 5)")
+                doc = "T9MIP"
+            Case "IM78"
+                Exec("REPLACE INTO SS_tblIdentityList (IdentityID, ItemID, StoreID, QtyUM1) VALUES ('" & number & "', '" & Item & "', '" & S1 & "', 7)")
+                Exec("INSERT INTO SS_tblSetup (UserID, LabelPrtID) VALUES ('" & JS_LoginID & "', 'FRIMSSB01') ON DUPLICATE KEY UPDATE LabelPrtID = 'FRIMSSB01'")
+        End Select
+        Exec("UPDATE GA_tblEntry SET DocumentID = '" & number & "' WHERE MRowID = '" & doc & "'")
+        Call New Welvotro.CL.CL_slkItemList().DataLoad()
+        Dim screen = Session.Open(code)
+        Try
+            If code = "IM78" Then
+                Session.Enter(screen, "txtIdentityID", number)
+                GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Session.Find(Of Control)(screen, "txtIdentityID"), {New KeyEventArgs(Keys.Enter)})
+                Session.Press(screen, "btnPrint")
+            Else
+                Dim list = Session.Find(Of GridView)(screen, "dgvList")
+                list.FocusedRowHandle = Enumerable.Range(0, list.RowCount).Single(Function(i) CStr(list.GetRowCellValue(i, "MRowID")) = doc)
+                Dim timer As New Timer With {.Interval = 100}
+                AddHandler timer.Tick, Sub()
+                                           For Each f In Application.OpenForms.OfType(Of IM_prtVoucher).Where(Function(g) g.Modal).ToArray()
+                                               timer.Stop()
+                                               Session.Enter(f, "optReport", layout)
+                                               Session.Enter(f, "cmbReportID", "FRIM" & layout & "01")
+                                               Session.Press(f, "btnPrint")
+                                               If f.DialogResult = DialogResult.None Then f.DialogResult = DialogResult.Cancel
+                                           Next
+                                       End Sub
+                timer.Start()
+                Session.Press(Session.Find(Of Control)(screen, "JS_ActionBar1"), "btnPrint")
+                timer.Dispose()
+            End If
+        Finally
+            Exec("UPDATE SS_tblSetup SET LabelPrtID = '' WHERE UserID = '" & JS_LoginID & "'")
+        End Try
+        Dim preview = Application.OpenForms.OfType(Of Welvotro.FR.FR_frmMaster).Last()
+        Assert.Equal(layout, preview.ParaFR.ReportID)
+        Dim lines = Session.Printed(preview)
+        Assert.Contains(lines, Function(l) l.Contains(number))
+        Assert.Contains(lines, Function(l) l.Split(" "c).Contains(Item))
     End Sub
 
     ' IE's BOM picker lists the approved internal receipts of its object and brings in, for the lines ticked, the materials of their
@@ -837,5 +921,21 @@ Public Class IMTests
         Assert.Equal({Item & " T9MID1 1 100 0", Item & " T9MID2 1 100 1"}, adjust(1))
         Assert.Empty(adjust(2))
         Assert.Equal({Item2 & "  3 300 0"}, adjust(9))
+    End Sub
+
+    ' An issue numbered through the document numbering (as MM's clearing numbers its IE): the next one gets the number after it.
+    <Fact>
+    Public Sub IssueNumbering_GivesASecondIssueTheNextNumber()
+        Clear()
+        Dim number = Function()
+                         Dim auto As New Welvotro.AP.AD_clsTransAuto With {.TransID = "IE", .EntryDate = Today, .iData = 1, .BranchID = JS_BranchID, .BankAcnoID = "", .ObjectID = ""}
+                         auto.GetNextID()
+                         Return auto.NextID
+                     End Function
+        Dim first = number()
+        Stock("II", S1, 10D, 1000D, Today)
+        Exec("UPDATE GA_tblEntry SET DocumentID = '" & first & "' WHERE MRowID = '" & CStr(Stock("IE", S1, 1D, 100D, Today).ListPosition()("MRowID")) & "'")
+        Dim fixedPart = first.Length - first.Reverse().TakeWhile(Function(c) Char.IsDigit(c)).Count()
+        Assert.Equal(first.Substring(0, fixedPart) & (CLng(first.Substring(fixedPart)) + 1).ToString(New String("0"c, first.Length - fixedPart)), number())
     End Sub
 End Class

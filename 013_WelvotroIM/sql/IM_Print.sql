@@ -1,6 +1,6 @@
 -- Print rows of IM's documents picked under SessionID (CZ_tblSelectedList, Func.ListPrt; or the document whose MRowID is the
 -- SessionID): z<OutputName>_IM_tmpMove (transfers, and MM's and OM's material transfers), _IM_tmpInvoice (stock lines of any
--- voucher, for the delivery invoice), _IM_tmpConfirm (confirmations), _IM_tmpMaster (material plans).
+-- voucher: II, IE, IA, and the delivery invoice), _IM_tmpConfirm (confirmations), _IM_tmpMaster (material plans), _IM_tmpRecord (counts).
 
 DELIMITER //
 
@@ -66,6 +66,21 @@ BEGIN
         'i.ColorID, i.SizeID, i.StoreID, IFNULL(c.UMID1, '''') AS UMID1, i.QtyUM1, IM_fnQtyRS(i.RowID) AS QtyUM1RS, i.Remark1, i.iRow ',
         'FROM GA_tblEntry e JOIN IM_tblRequire q ON q.MRowID = e.MRowID JOIN IM_tblRequireItem i ON i.MRowID = e.MRowID ',
         'LEFT JOIN CL_tblObjectList o ON o.ObjectID = e.ObjectID LEFT JOIN CL_tblItemList c ON c.ItemID = i.ItemID ',
+        'WHERE e.MRowID IN (SELECT s.MRowID FROM CZ_tblSelectedList s WHERE s.SessionID = ?) OR e.MRowID = ? ORDER BY e.DocumentID, i.iRow'), SessionID);
+END //
+
+DELIMITER ;
+
+DELIMITER //
+
+-- Counts (IST): z<OutputName>_IM_tmpRecord, the count's store and its counted lines.
+CREATE PROCEDURE IM_prtRecord(IN SessionID VARCHAR(20), IN OutputName VARCHAR(100))
+BEGIN
+    CALL IM_spPrt_Make(OutputName, 'IM_tmpRecord', CONCAT('SELECT e.MRowID, e.DocumentID, e.DocumentDate, e.Memo1, r.StoreID, ',
+        'IFNULL(s.StoreName1, '''') AS StoreName1, i.RowID, i.ItemID, IFNULL(c.ItemName1, '''') AS ItemName1, i.ColorID, i.SizeID, i.LotID, ',
+        'i.IdentityID, IFNULL(c.UMID1, '''') AS UMID1, i.QtyUM1, i.Remark1, i.iRow ',
+        'FROM GA_tblEntry e JOIN IM_tblRecord r ON r.MRowID = e.MRowID JOIN IM_tblRecordItem i ON i.MRowID = e.MRowID ',
+        'LEFT JOIN CL_tblStoreList s ON s.StoreID = r.StoreID LEFT JOIN CL_tblItemList c ON c.ItemID = i.ItemID ',
         'WHERE e.MRowID IN (SELECT s.MRowID FROM CZ_tblSelectedList s WHERE s.SessionID = ?) OR e.MRowID = ? ORDER BY e.DocumentID, i.iRow'), SessionID);
 END //
 

@@ -10,7 +10,7 @@ Imports Welvotro.Libs
 Public Class IM_prtVoucher
     ''' <summary>The voucher type a requisition is for (IS/IR: IE, IT, IX...).</summary>
     Public Property TransIV As String = ""
-    ''' <summary>The procedure of the voucher's own layouts; GJ1 and InvIT have theirs.</summary>
+    ''' <summary>The procedure of the voucher's own layouts (the stock vouchers': IM_prtInvoice); GJ1 and InvIT have theirs.</summary>
     Protected Property ProcName As String = "IM_prtMove"
 
     Public Sub New()

@@ -3,19 +3,19 @@ Option Compare Text
 
 Public Class IM_prtVoucherII : Inherits IM_prtVoucher
     Public Sub New()
-        Layouts("II", "Phiếu nhập kho", "GJ1", "Phiếu hạch toán") : Name = "IM_prtVoucherII"
+        ProcName = "IM_prtInvoice" : Layouts("II", "Phiếu nhập kho", "GJ1", "Phiếu hạch toán") : Name = "IM_prtVoucherII"
     End Sub
 End Class
 
 Public Class IM_prtVoucherIE : Inherits IM_prtVoucher
     Public Sub New()
-        Layouts("IE", "Phiếu xuất kho", "InvIT", "Hóa đơn VCNB", "GJ1", "Phiếu hạch toán") : Name = "IM_prtVoucherIE"
+        ProcName = "IM_prtInvoice" : Layouts("IE", "Phiếu xuất kho", "InvIT", "Hóa đơn VCNB", "GJ1", "Phiếu hạch toán") : Name = "IM_prtVoucherIE"
     End Sub
 End Class
 
 Public Class IM_prtVoucherIA : Inherits IM_prtVoucher
     Public Sub New()
-        Layouts("IA", "Phiếu điều chỉnh", "GJ1", "Phiếu hạch toán") : Name = "IM_prtVoucherIA"
+        ProcName = "IM_prtInvoice" : Layouts("IA", "Phiếu điều chỉnh", "GJ1", "Phiếu hạch toán") : Name = "IM_prtVoucherIA"
     End Sub
 End Class
 
