@@ -6,7 +6,7 @@ Imports Welvotro.IM
 ' their adjustment lines, the average cost goes into the lines going out.
 <Collection("Program")>
 Public Class IMTests
-    Private Const Item = "T9IMI", S1 = "T9MK1", S2 = "T9MK2", Acct = "T9M152"
+    Private Const Item = "T9IMI", Item2 = "T9IMB", S1 = "T9MK1", S2 = "T9MK2", Acct = "T9M152"
 
     Private Shared Sub Exec(sql As String)
         With JS_SVR
@@ -27,18 +27,20 @@ Public Class IMTests
     End Function
 
     Private Shared Sub Clear()
-        Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1, UMID1, Factor1, iItem) VALUES ('" & Item & "', 'Hàng chuyển thử', 'KG', 1, 1)")
+        Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1, UMID1, UMID2, Factor1, iItem) VALUES ('" & Item & "', 'Hàng chuyển thử', 'KG', '', 1, 1), " &
+             "('" & Item2 & "', 'Hàng thùng thử', 'KG', 'KG', 1, 1)")
         Exec("INSERT IGNORE INTO CL_tblItemUM (UMID, UMName1) VALUES ('KG', 'Ki lô gam')")
         Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('" & Acct & "', 'Kho thử', 0)")
         Exec("INSERT IGNORE INTO CL_tblStoreList (StoreID, StoreName1) VALUES ('" & S1 & "', 'Kho một'), ('" & S2 & "', 'Kho hai')")
         Exec("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, IsCustomer) VALUES ('T9MO', 'Đối tượng thử', 1)")
         Exec("INSERT IGNORE INTO CL_tblItemIEMode (IEModeID, IEModeName1, iIEMode, TransID) VALUES ('T9MIT', 'Chuyển thử', 3, 'IT'), ('T9MIN', 'Nhận thử', 3, 'IN')")
         For Each t In {"IM_tblEntry", "IM_tblMove", "IM_tblAlter", "IM_tblRequire", "IM_tblRecord", "IM_tblMaster", "GA_tblEntry"}
-            Exec("DELETE FROM " & t & " WHERE MRowID IN (SELECT MRowID FROM IM_tblEntryItem WHERE ItemID = '" & Item & "' UNION " &
+            Exec("DELETE FROM " & t & " WHERE MRowID IN (SELECT MRowID FROM IM_tblEntryItem WHERE ItemID IN ('" & Item & "', '" & Item2 & "') UNION " &
                  "SELECT MRowID FROM IM_tblRequireItem WHERE ItemID = '" & Item & "' UNION SELECT MRowID FROM IM_tblRecordItem WHERE ItemID = '" & Item & "' UNION " &
                  "SELECT MRowID FROM IM_tblMasterItem WHERE ItemID = '" & Item & "')")
         Next
         Exec("DELETE FROM SM_tblOrder WHERE MRowID = 'T9MSO'") : Exec("DELETE FROM PM_tblOrder WHERE MRowID = 'T9MPO'")
+        Exec("DELETE FROM IM_tblEntryItem WHERE ItemID = '" & Item2 & "'")
         For Each t In {"IM_tblEntryItem", "IM_tblMoveItem", "IM_tblRequireItem", "IM_tblRecordItem", "SM_tblOrderItem", "PM_tblOrderItem", "IM_tblSafetyStockItem", "IM_tblMasterItem", "IM_tblEvaluteItem"}
             Exec("DELETE FROM " & t & " WHERE ItemID = '" & Item & "'")
         Next
@@ -87,8 +89,8 @@ Public Class IMTests
     End Function
 
     ' Presses the button of box (or the button box) on screen and, in the picker it opens, ticks every document listed (or only the
-    ' document numbered only) and every line of them and takes them.
-    Private Shared Sub Pick(screen As Form, box As String, Optional only As String = Nothing)
+    ' document numbered only) and every line of them and takes them (button: the box's button that opens it).
+    Private Shared Sub Pick(screen As Form, box As String, Optional only As String = Nothing, Optional button As Integer = 0)
         Dim timer As New Timer With {.Interval = 100}
         AddHandler timer.Tick, Sub()
                                    For Each f In Application.OpenForms.OfType(Of JS_Form).Where(Function(g) g.Modal).ToArray()
@@ -108,7 +110,7 @@ Public Class IMTests
                                End Sub
         timer.Start()
         Dim edit = TryCast(Session.Find(Of Control)(screen, box), DevExpress.XtraEditors.ButtonEdit)
-        If edit Is Nothing Then Session.Press(screen, box) Else edit.PerformClick(edit.Properties.Buttons(0))
+        If edit Is Nothing Then Session.Press(screen, box) Else edit.PerformClick(edit.Properties.Buttons(button))
         timer.Dispose()
     End Sub
 
@@ -645,7 +647,7 @@ Public Class IMTests
     <InlineData("IM13")> <InlineData("IM14")> <InlineData("IM15")> <InlineData("IM19")> <InlineData("IM20")> <InlineData("IM25")>
     <InlineData("IM27")> <InlineData("IM29")> <InlineData("IM42")> <InlineData("IM43")> <InlineData("IM44")> <InlineData("IM45")>
     <InlineData("IM71")> <InlineData("IM73")> <InlineData("IM74")> <InlineData("IM77")> <InlineData("IM82")> <InlineData("IM83")>
-    <InlineData("IM84")> <InlineData("IM85")> <InlineData("IM88")> <InlineData("IM92")> <InlineData("IM94")>
+    <InlineData("IM84")> <InlineData("IM85")> <InlineData("IM88")> <InlineData("IM92")> <InlineData("IM94")> <InlineData("IM28")>
     Public Sub Report_PrintPreviewsItsRows(code As String)
         Clear()
         Stock("II", S1, 10D, 1000D, Today)
@@ -663,7 +665,7 @@ Public Class IMTests
                 Exec("DELETE FROM IM_tblSafetyStock WHERE MRowID = 'T9MSL'")
                 Exec("INSERT INTO IM_tblSafetyStock (MRowID, MenuID, Date1, Date2) VALUES ('T9MSL', 'IML', CURDATE() - INTERVAL 1 YEAR, CURDATE() + INTERVAL 1 YEAR)")
                 Exec("INSERT INTO IM_tblSafetyStockItem (MRowID, ItemID, MinQty, MaxQty) VALUES ('T9MSL', '" & Item & "', 12, 15)")
-            Case "IM27"
+            Case "IM27", "IM28"
                 Dim rec As New IM_clsRecord With {.iSave = 2, .SessionID = JS_Funs.JS_NewID}
                 rec.ListLoad(" WHERE (1=0)")
                 rec.ListAdd()("StoreID") = S1
@@ -692,6 +694,90 @@ Public Class IMTests
             Session.Press(If(code = "IM88", Session.Find(Of Control)(screen, "JS_ActionBar1"), screen), "btnPrint")
         End Using
         Assert.Contains(Session.Printed(screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single()), Function(l) l.Split(" "c).Contains(If(code = "IM88", CStr(doc("DocumentID")), Item)))
+    End Sub
+
+    ' Each document's Print as its screen offers it, on the document focused in its list: the layout chosen in the print dialog
+    ' (IM_prtVoucher; the confirmations and the plan print straight) previews its template over the rows the print procedure wrote,
+    ' the document's number above the line of its item; IM78 prints the identity code's label on the template SS's setup names.
+    <Theory>
+    <InlineData("II", "II")> <InlineData("IE", "IE")> <InlineData("IE", "InvIT")> <InlineData("IA", "IA")> <InlineData("IT", "IT")>
+    <InlineData("IX", "IX")> <InlineData("IN", "IN")> <InlineData("IS", "IS")> <InlineData("IR", "IR")> <InlineData("IST", "IST")>
+    <InlineData("ID", "ID")> <InlineData("IU", "IU")> <InlineData("IP", "IP")> <InlineData("IM78", "SSB")>
+    Public Sub Document_PrintPreviewsItsNumberAboveItsLines(code As String, layout As String)
+        Clear()
+        Stock("II", S1, 10D, 1000D, Today)
+        Dim doc = CStr(Stock("IE", S1, 4D, 400D, Today).ListPosition()("MRowID")), number = "T9MDOC"
+        Select Case code
+            Case "II" : doc = CStr(Stock("II", S1, 3D, 300D, Today).ListPosition()("MRowID"))
+            Case "IT", "IX", "IN" : doc = CStr(Move(code, S1, S2, 2D).ListPosition()("MRowID"))
+            Case "IA"
+                Dim adj As New IM_clsAlter With {.Trans = New JS_clsTrans With {.TransID = "IA"}, .iSave = 2, .SessionID = JS_Funs.JS_NewID}
+                adj.ListLoad(" WHERE (1=0)") : adj.ListAdd() : adj.ItemLoad(True)
+                Dim line = adj.ItemNew(True)
+                line("ItemID") = Item : line("StoreID") = S2 : line("IvmAcctID") = Acct : line("QtyUM1") = 3D
+                Assert.True(adj.ItemSave() AndAlso adj.ListSave())
+                doc = CStr(adj.ListPosition()("MRowID"))
+            Case "IS", "IR"
+                Dim rs As New IM_clsRequire With {.Trans = New JS_clsTrans With {.TransID = code}, .iSave = 2, .SessionID = JS_Funs.JS_NewID}
+                rs.ListLoad(" WHERE (1=0)") : rs.ListAdd() : rs.ItemLoad(True)
+                Dim line = rs.ItemNew()
+                line("ItemID") = Item : line("StoreID") = S1 : line("QtyUM1") = 6D
+                Assert.True(rs.ItemSave() AndAlso rs.ListSave())
+                doc = CStr(rs.ListPosition()("MRowID"))
+            Case "IST"
+                Dim rec As New IM_clsRecord With {.iSave = 2, .SessionID = JS_Funs.JS_NewID}
+                rec.ListLoad(" WHERE (1=0)") : rec.ListAdd()("StoreID") = S1 : rec.ItemLoad(True)
+                Dim line = rec.ItemNew()
+                line("ItemID") = Item : line("StoreID") = S1 : line("QtyUM1") = 7D
+                Assert.True(rec.ItemSave() AndAlso rec.ListSave())
+                doc = CStr(rec.ListPosition()("MRowID"))
+            Case "ID", "IU"
+                Exec("DELETE FROM IM_tblConfirmItem WHERE MRowID = 'T9MCF'") : Exec("DELETE FROM IM_tblConfirm WHERE MRowID = 'T9MCF'")
+                Exec("INSERT INTO IM_tblConfirm (MRowID, EntryID, EntryDate, TransID, TransIV, StoreID, BranchID) VALUES ('T9MCF', '" & number & "', CURDATE(), '" & code & "', 'IE', '" & S1 & "', '" & JS_BranchID & "')")
+                Exec("INSERT INTO IM_tblConfirmItem (RowID, MRowID, IVmRowID, IVDRowID, StoreID, QtyUM1) SELECT 'T9MCF1', 'T9MCF', MRowID, RowID, StoreID, 4 FROM IM_tblEntryItem WHERE MRowID = '" & doc & "'")
+                doc = "T9MCF"
+            Case "IP"
+                Exec("DELETE FROM IM_tblMaster WHERE MRowID = 'T9MIP'")
+                Exec("INSERT INTO IM_tblMaster (MRowID, MasterID, MasterDate, BranchID, TransID) VALUES ('T9MIP', '" & number & "', CURDATE(), '" & JS_BranchID & "', 'IP')")
+                Exec("INSERT INTO IM_tblMasterItem (RowID, MRowID, ItemID, StoreID, QtyUM1) VALUES ('T9MIP1', 'T9MIP', '" & Item & "', '" & S1 & "', 5)")
+                doc = "T9MIP"
+            Case "IM78"
+                Exec("REPLACE INTO SS_tblIdentityList (IdentityID, ItemID, StoreID, QtyUM1) VALUES ('" & number & "', '" & Item & "', '" & S1 & "', 7)")
+                Exec("INSERT INTO SS_tblSetup (UserID, LabelPrtID) VALUES ('" & JS_LoginID & "', 'FRIMSSB01') ON DUPLICATE KEY UPDATE LabelPrtID = 'FRIMSSB01'")
+        End Select
+        Exec("UPDATE GA_tblEntry SET DocumentID = '" & number & "' WHERE MRowID = '" & doc & "'")
+        Call New Welvotro.CL.CL_slkItemList().DataLoad()
+        Dim screen = Session.Open(code)
+        Try
+            If code = "IM78" Then
+                Session.Enter(screen, "txtIdentityID", number)
+                GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Session.Find(Of Control)(screen, "txtIdentityID"), {New KeyEventArgs(Keys.Enter)})
+                Session.Press(screen, "btnPrint")
+            Else
+                Dim list = Session.Find(Of GridView)(screen, "dgvList")
+                list.FocusedRowHandle = Enumerable.Range(0, list.RowCount).Single(Function(i) CStr(list.GetRowCellValue(i, "MRowID")) = doc)
+                Dim timer As New Timer With {.Interval = 100}
+                AddHandler timer.Tick, Sub()
+                                           For Each f In Application.OpenForms.OfType(Of IM_prtVoucher).Where(Function(g) g.Modal).ToArray()
+                                               timer.Stop()
+                                               Session.Enter(f, "optReport", layout)
+                                               Session.Enter(f, "cmbReportID", "FRIM" & layout & "01")
+                                               Session.Press(f, "btnPrint")
+                                               If f.DialogResult = DialogResult.None Then f.DialogResult = DialogResult.Cancel
+                                           Next
+                                       End Sub
+                timer.Start()
+                Session.Press(Session.Find(Of Control)(screen, "JS_ActionBar1"), "btnPrint")
+                timer.Dispose()
+            End If
+        Finally
+            Exec("UPDATE SS_tblSetup SET LabelPrtID = '' WHERE UserID = '" & JS_LoginID & "'")
+        End Try
+        Dim preview = Application.OpenForms.OfType(Of Welvotro.FR.FR_frmMaster).Last()
+        Assert.Equal(layout, preview.ParaFR.ReportID)
+        Dim lines = Session.Printed(preview)
+        Assert.Contains(lines, Function(l) l.Contains(number))
+        Assert.Contains(lines, Function(l) l.Split(" "c).Contains(Item))
     End Sub
 
     ' IE's BOM picker lists the approved internal receipts of its object and brings in, for the lines ticked, the materials of their
@@ -764,5 +850,92 @@ Public Class IMTests
         Pick(screen, "btnOSS", "T9MPO")
         Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
         Assert.Equal({Item & " 4 T9MPO"}, Enumerable.Range(0, lines.RowCount).Select(Function(i) lines.GetRowCellValue(i, "ItemID") & " " & CDec(lines.GetRowCellValue(i, "QtyUM1")).ToString("0.##") & " " & CStr(lines.GetDataRow(i)("POMRowID"))))
+    End Sub
+
+    ' IS's production-order picker (materials to issue, TransIV ME) lists the material lines of the orders chosen and brings in those ticked.
+    <Fact>
+    Public Sub ProductionOrderPicker_OfAnIssueRequisition_BringsInTheMaterialsOfTheOrder()
+        Clear()
+        Exec("DELETE FROM MM_tblOrderM WHERE MRowID = 'T9MMO'") : Exec("DELETE FROM MM_tblOrder WHERE MRowID = 'T9MMO'")
+        Exec("INSERT INTO MM_tblOrder (MRowID, OrderID, OrderDate, ObjectID, BranchID, TransID) VALUES ('T9MMO', 'T9MMO', CURDATE(), 'T9MO', '" & JS_BranchID & "', 'MO')")
+        Exec("INSERT INTO MM_tblOrderM (RowID, MRowID, MItemID, StoreID, QtyUM1, QtyUM2) VALUES ('T9MMO1', 'T9MMO', '" & Item & "', '" & S1 & "', 7, 7)")
+        Dim screen = Session.Open("IS")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "slkObjectID", "T9MO")
+        Session.Enter(screen, "slkAssignTo", JS_LoginID)
+        Session.Enter(screen, "cmbTransRQ", "MO")
+        Session.Enter(screen, "slkTransIV", "ME")
+        Pick(screen, "txtMOID", "T9MMO", 1)
+        Assert.Equal("T9MMO", Session.Find(Of Control)(screen, "txtMOID").Text)
+        Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
+        Assert.Equal({Item & " 7 T9MMO"}, Enumerable.Range(0, lines.RowCount).Select(Function(i) lines.GetRowCellValue(i, "ItemID") & " " & CDec(lines.GetRowCellValue(i, "QtyUM1")).ToString("0.##") & " " & CStr(lines.GetDataRow(i)("MOMRowID"))))
+    End Sub
+
+    ' II typed on its screen: each line gets its second unit's quantity, and the empty line the grid keeps after them is not saved.
+    <Fact>
+    Public Sub Receipt_TypedOnItsScreen_SavesOnlyItsItemLinesWithTheirSecondUnit()
+        Clear()
+        Exec("INSERT IGNORE INTO CL_tblItemIEMode (IEModeID, IEModeName1, iIEMode, TransID, OffAcctID) VALUES ('T9MII', 'Nhập thử', 1, 'II', '" & Acct & "')")
+        Dim docs = "SELECT MRowID FROM GA_tblEntry WHERE Memo1 = 'Nhập hai dòng thử'"
+        Dim screen = Session.Open("II")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "slkIEmodeID", "T9MII")
+        Session.Enter(screen, "slkObjectID", "T9MO")
+        Session.Enter(screen, "txtMemo1", "Nhập hai dòng thử")
+        Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
+        GetType(DevExpress.XtraGrid.Views.Base.BaseView).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lines, {EventArgs.Empty})
+        For Each line In {(0, 12D, 240000D), (1, 7D, 150000D)}
+            lines.FocusedRowHandle = line.Item1
+            For Each cell In {("ItemID", CObj(Item2)), ("StoreID", S2), ("IvmAcctID", Acct), ("QtyUM1", line.Item2), ("CostUM1", line.Item3)}
+                lines.SetRowCellValue(line.Item1, cell.Item1, cell.Item2)
+            Next
+        Next
+        Assert.Equal(3, lines.RowCount)
+        Using Session.Answer(DialogResult.Cancel)
+            Session.Press(screen, "btnSave")
+        End Using
+        Assert.Equal(1, CType(screen, JS_Form).iStatus)
+        Assert.Equal({"12 12 2880000", "7 7 1050000"}, Rows("SELECT CONCAT(CAST(QtyUM1 AS SIGNED), ' ', CAST(QtyUM2 AS SIGNED), ' ', CAST(CostAmt AS SIGNED)) " &
+                                                             "FROM IM_tblEntryItem WHERE MRowID IN (" & docs & ") ORDER BY iRow"))
+    End Sub
+
+    ' The count's adjustment (IE/II's picker IM_frmInsideIST): by each identity code counted (1), by each item counted as a whole (2), or
+    ' every item the store holds (9), where one not counted comes to 0.
+    <Fact>
+    Public Sub CountAdjustment_OptionsAdjustByIdentityCodeByItemOrEveryItemOfTheStore()
+        Clear()
+        For Each held In {("T9MID1", 6D), ("T9MID2", 4D), ("", 3D)}
+            Dim doc = CStr(Stock("II", S2, held.Item2, held.Item2 * 100, Today.AddDays(-1)).ListPosition()("MRowID"))
+            Exec("UPDATE IM_tblEntryItem SET IdentityID = '" & held.Item1 & "'" & If(held.Item1 = "", ", ItemID = '" & Item2 & "'", "") & " WHERE MRowID = '" & doc & "'")
+        Next
+        Dim rec As New IM_clsRecord With {.iSave = 2, .SessionID = JS_Funs.JS_NewID}
+        rec.ListLoad(" WHERE (1=0)")
+        rec.ListAdd()("StoreID") = S2
+        rec.ItemLoad(True)
+        For Each counted In {"T9MID1", "T9MID2"}
+            Dim line = rec.ItemNew()
+            line("ItemID") = Item : line("StoreID") = S2 : line("IdentityID") = counted : line("QtyUM1") = 5D
+        Next
+        Assert.True(rec.ItemSave() AndAlso rec.ListSave())
+        Dim adjust = Function(iAdj As Integer) Report("IM_spInsideItem_IST", {"ItemID", "IdentityID", "QtyUM1", "CostAmt", "IsInput"}, S2, Today, 0, iAdj, False, "T9M").OrderBy(Function(l) l)
+        Assert.Equal({Item & " T9MID1 1 100 0", Item & " T9MID2 1 100 1"}, adjust(1))
+        Assert.Empty(adjust(2))
+        Assert.Equal({Item2 & "  3 300 0"}, adjust(9))
+    End Sub
+
+    ' An issue numbered through the document numbering (as MM's clearing numbers its IE): the next one gets the number after it.
+    <Fact>
+    Public Sub IssueNumbering_GivesASecondIssueTheNextNumber()
+        Clear()
+        Dim number = Function()
+                         Dim auto As New Welvotro.AP.AD_clsTransAuto With {.TransID = "IE", .EntryDate = Today, .iData = 1, .BranchID = JS_BranchID, .BankAcnoID = "", .ObjectID = ""}
+                         auto.GetNextID()
+                         Return auto.NextID
+                     End Function
+        Dim first = number()
+        Stock("II", S1, 10D, 1000D, Today)
+        Exec("UPDATE GA_tblEntry SET DocumentID = '" & first & "' WHERE MRowID = '" & CStr(Stock("IE", S1, 1D, 100D, Today).ListPosition()("MRowID")) & "'")
+        Dim fixedPart = first.Length - first.Reverse().TakeWhile(Function(c) Char.IsDigit(c)).Count()
+        Assert.Equal(first.Substring(0, fixedPart) & (CLng(first.Substring(fixedPart)) + 1).ToString(New String("0"c, first.Length - fixedPart)), number())
     End Sub
 End Class
