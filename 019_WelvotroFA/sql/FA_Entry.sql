@@ -1,6 +1,7 @@
 -- Fixed-asset vouchers: purchase (FN), return (FT), adjustment (FA), opening balance (FB), depreciation (FP), liquidation (FS)
 -- and prepaid-cost allocation (FE, FC). The header is a general-journal entry (GA_tblEntry) with FA's own fields in FA_tblEntry;
--- the asset lines are FA_tblEntryDetail (staged under SessionID while a save runs).
+-- the asset lines are FA_tblEntryDetail (staged under SessionID while a save runs), the journal lines that a save writes from them
+-- GA_tblEntryDetail (FA_pEntry_Post).
 
 CREATE TABLE FA_tblEntry (
     MRowID       VARCHAR(20)   NOT NULL PRIMARY KEY,
@@ -137,7 +138,60 @@ BEGIN
         DELETE v FROM GA_tblEntryDev v WHERE v.MRowID = vID AND v.SessionID = '';
         UPDATE GA_tblEntryDev v SET v.MRowID = vID, v.SessionID = '' WHERE v.SessionID = SessionID;
     END IF;
+    CALL FA_pEntry_Post(vID);
     SELECT vID AS MRowID, vDoc AS DocumentID, TRUE AS IsReturn;
+END //
+
+-- The voucher's journal lines (GA_tblEntryDetail, SessionID ''), which GA's reports and the voucher print (GJ1) read, written from
+-- FA's lines and the accounts they carry in place of the ones before; each asset line is one offset, debit positive:
+-- FN the asset's cost (FaAcctID) and its VAT against the vendor (DebtAcctID), the import and excise taxes (TaxImpAcctID, EcsAcctID)
+-- and, for an import, the VAT against VatImpAcctID; FT the same the other way round; FS the depreciation (DepAcctID) and what is
+-- left (OffAcctID) against the cost, the customer against the sale (SaleAcctID) and its VAT; the depreciation run (FP, SysID Dep)
+-- OffFaAcctID against OffDepAcctID; an adjustment or opening balance (FA, FB) the cost against OffFaAcctID and OffDepAcctID against
+-- the depreciation; FE each cost's allocation account (AlloAcctID) against its prepaid account (PreAcctID).
+CREATE PROCEDURE FA_pEntry_Post(IN MRowID VARCHAR(20))
+BEGIN
+    DELETE g FROM GA_tblEntryDetail g WHERE g.MRowID = MRowID AND g.SessionID = '';
+    INSERT INTO GA_tblEntryDetail (RowID, MRowID, SessionID, AccountID, Debit, Credit, OrglAmt, DebtObjID, OrglID, OrglRate, ProjID, JobID,
+        CostID, Remark1, OffsetID, VatID, VatAcctID, BaseAmtBefVat, BaseAmtVat, iRow)
+    WITH x AS (
+        SELECT d.*, IFNULL(a.FaAcctID, '') AS FaAcctID, IFNULL(a.DepAcctID, '') AS DepAcctID, f.DebtObjID, f.DebtAcctID,
+               f.VatAcctID, f.TaxImpAcctID, f.VatImpAcctID, f.EcsAcctID, f.IsImport, IF(e.TransID = 'FT', -1, 1) AS s,
+               CASE WHEN e.TransID IN ('FN', 'FT') THEN 'N' WHEN e.TransID = 'FS' THEN 'S'
+                    WHEN e.TransID = 'FP' OR e.SysID = 'Dep' THEN 'P' ELSE 'A' END AS Kind,
+               IF(d.Remark1 <> '', d.Remark1, e.Memo1) AS Memo, ROW_NUMBER() OVER (ORDER BY d.iRow, d.RowID) AS o
+          FROM GA_tblEntry e JOIN FA_tblEntryDetail d ON d.MRowID = e.MRowID AND d.SessionID = ''
+          LEFT JOIN FA_tblEntry f ON f.MRowID = e.MRowID LEFT JOIN FA_tblAssetList a ON a.CardID = d.CardID
+         WHERE e.MRowID = MRowID),
+    j (o, k, AccountID, Amt, OrglAmt, DebtObjID, ProjID, JobID, CostID, Remark1, VatID, VatAcctID, BefVat, Vat) AS (
+        SELECT x.o, 1, x.FaAcctID, x.s * x.BaseAmtBefVat, x.s * x.OrglAmtBefVat, '', x.ProjID, x.JobID, x.CostID, x.Memo, '', '', 0, 0 FROM x WHERE x.Kind = 'N'
+        UNION ALL SELECT x.o, 2, x.VatAcctID, x.s * x.BaseAmtVat, x.s * x.OrglAmtVat, '', '', '', '', x.Memo, x.VatID, x.VatAcctID, x.BaseAmtBefVat, x.BaseAmtVat FROM x WHERE x.Kind = 'N'
+        UNION ALL SELECT x.o, 3, x.DebtAcctID, -x.s * (x.BaseAmt - x.BaseAmtDis + IF(x.IsImport, 0, x.BaseAmtVat)),
+                  -x.s * (x.OrglAmt - x.OrglAmtDis + IF(x.IsImport, 0, x.OrglAmtVat)), x.DebtObjID, '', '', '', x.Memo, '', '', 0, 0 FROM x WHERE x.Kind = 'N'
+        UNION ALL SELECT x.o, 4, x.TaxImpAcctID, -x.s * x.BaseAmtTax, -x.s * x.OrglAmtTax, '', '', '', '', x.Memo, '', '', 0, 0 FROM x WHERE x.Kind = 'N'
+        UNION ALL SELECT x.o, 5, x.EcsAcctID, -x.s * x.BaseAmtEcs, -x.s * x.OrglAmtEcs, '', '', '', '', x.Memo, '', '', 0, 0 FROM x WHERE x.Kind = 'N'
+        UNION ALL SELECT x.o, 6, x.VatImpAcctID, -x.s * x.BaseAmtVat, -x.s * x.OrglAmtVat, '', '', '', '', x.Memo, '', '', 0, 0 FROM x WHERE x.Kind = 'N' AND x.IsImport
+        UNION ALL SELECT x.o, 1, x.DepAcctID, x.DepAmt, x.DepAmt, '', '', '', '', x.Memo, '', '', 0, 0 FROM x WHERE x.Kind = 'S'
+        UNION ALL SELECT x.o, 2, x.OffAcctID, x.FaAmt - x.DepAmt, x.FaAmt - x.DepAmt, '', x.ProjID, x.JobID, x.CostID, x.Memo, '', '', 0, 0 FROM x WHERE x.Kind = 'S'
+        UNION ALL SELECT x.o, 3, x.FaAcctID, -x.FaAmt, -x.FaAmt, '', '', '', '', x.Memo, '', '', 0, 0 FROM x WHERE x.Kind = 'S'
+        UNION ALL SELECT x.o, 4, x.DebtAcctID, x.BaseAmtBefVat + x.BaseAmtVat, x.OrglAmtBefVat + x.OrglAmtVat, x.DebtObjID, '', '', '', x.Memo, '', '', 0, 0 FROM x WHERE x.Kind = 'S'
+        UNION ALL SELECT x.o, 5, x.SaleAcctID, -x.BaseAmtBefVat, -x.OrglAmtBefVat, '', x.ProjID, x.JobID, x.CostID, x.Memo, '', '', 0, 0 FROM x WHERE x.Kind = 'S'
+        UNION ALL SELECT x.o, 6, x.VatAcctID, -x.BaseAmtVat, -x.OrglAmtVat, '', '', '', '', x.Memo, x.VatID, x.VatAcctID, x.BaseAmtBefVat, x.BaseAmtVat FROM x WHERE x.Kind = 'S'
+        UNION ALL SELECT x.o, 1, x.OffFaAcctID, x.DepAmt, x.DepAmt, '', x.ProjID, x.JobID, x.CostID, x.Memo, '', '', 0, 0 FROM x WHERE x.Kind = 'P'
+        UNION ALL SELECT x.o, 2, x.OffDepAcctID, -x.DepAmt, -x.DepAmt, '', '', '', '', x.Memo, '', '', 0, 0 FROM x WHERE x.Kind = 'P'
+        UNION ALL SELECT x.o, 1, x.FaAcctID, x.FaAmt, x.FaAmt, '', '', '', '', x.Memo, '', '', 0, 0 FROM x WHERE x.Kind = 'A'
+        UNION ALL SELECT x.o, 2, x.OffFaAcctID, -x.FaAmt, -x.FaAmt, '', x.ProjID, x.JobID, x.CostID, x.Memo, '', '', 0, 0 FROM x WHERE x.Kind = 'A'
+        UNION ALL SELECT x.o, 3, x.OffDepAcctID, x.DepAmt, x.DepAmt, '', x.ProjID, x.JobID, x.CostID, x.Memo, '', '', 0, 0 FROM x WHERE x.Kind = 'A'
+        UNION ALL SELECT x.o, 4, x.DepAcctID, -x.DepAmt, -x.DepAmt, '', '', '', '', x.Memo, '', '', 0, 0 FROM x WHERE x.Kind = 'A'
+        UNION ALL SELECT DENSE_RANK() OVER (ORDER BY l.RowID), k.k, IF(k.k = 1, l.AlloAcctID, p.PreAcctID), IF(k.k = 1, l.AlloAmt, -l.AlloAmt),
+                  IF(k.k = 1, l.AlloAmt, -l.AlloAmt), '', IF(k.k = 1, l.ProjID, ''), IF(k.k = 1, l.JobID, ''), IF(k.k = 1, l.CostID, ''),
+                  IF(p.Remark1 <> '', p.Remark1, e.Memo1), '', '', 0, 0
+          FROM GA_tblEntry e JOIN FA_tblPreCostAllo l ON l.MRowID = e.MRowID JOIN FA_tblPreCostList p ON p.RowID = l.PreRowID
+          JOIN (SELECT 1 AS k UNION ALL SELECT 2) k WHERE e.MRowID = MRowID)
+    SELECT FA_fnNewID(), e.MRowID, '', j.AccountID, GREATEST(j.Amt, 0), GREATEST(-j.Amt, 0), ABS(j.OrglAmt), j.DebtObjID, e.OrglID, e.OrglRate,
+           j.ProjID, j.JobID, j.CostID, j.Remark1, CAST(j.o AS CHAR), j.VatID, j.VatAcctID, j.BefVat, j.Vat, ROW_NUMBER() OVER (ORDER BY j.o, j.k)
+      FROM j JOIN GA_tblEntry e ON e.MRowID = MRowID
+     WHERE j.Amt <> 0 OR j.BefVat <> 0;
 END //
 
 CREATE PROCEDURE FA_pEntry_Del(IN MRowID VARCHAR(20))
