@@ -32,6 +32,12 @@ Public Class FATests
         Query("CALL FA_spAssetList_Save('" & card & "', '" & assetID & "', N'Tài sản thử', '', '2026-01-01', 36, '2113', '2141', '', 'ADMIN', 2)")
     End Sub
 
+    ' The journal lines that a voucher's save wrote (GA_tblEntryDetail): account, debit and credit, in order.
+    Private Shared Function Ledger(mRowID As String) As String()
+        Return Query("SELECT CONCAT(AccountID, ' ', ROUND(Debit), ' ', ROUND(Credit)) FROM GA_tblEntryDetail WHERE MRowID = '" & mRowID & "' AND SessionID = '' ORDER BY iRow").
+            Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray()
+    End Function
+
     <Fact>
     Public Sub Purchase_SavedVoucherComesBackWithItsLineOnReopen()
         Query("CALL FA_spAssetList_Del('TFA1')")
@@ -121,20 +127,38 @@ Public Class FATests
         NewCard("TFA7", "TFA-07C")
         Query("CALL FA_spAssetMove_Save('', 'TFA7', '2026-01-01', 'CN01', 'TFAD', '', '', '', '', '', '', 'ADMIN', 2)")
         Voucher("FB", PeriodStart().AddDays(-1), "TFA7", 2400000, 400000, 24, 4)
+        Counted("Kiểm kê thử")
+        Dim saved = Query("SELECT r.RecordID, a.AssetID, i.FaAmt - i.DepAmt FROM FA_tblRecord r JOIN FA_tblRecordItem i ON i.MRowID = r.MRowID JOIN FA_tblAssetList a ON a.CardID = i.CardID WHERE r.DepartID = 'TFAD' AND r.Memo1 = N'Kiểm kê thử'")
+        Assert.Equal("TFA-07C 2000000", saved.Rows(0)(1) & " " & CDec(saved.Rows(0)(2)).ToString("0"))
+        Query("DELETE FROM FA_tblRecord WHERE DepartID = 'TFAD'")
+    End Sub
+
+    ' The department's count saved from the FST screen (its assets got by btnGet); its number.
+    Private Shared Function Counted(memo As String) As String
         Dim screen = Session.Open("FST")
         Session.Press(screen, "btnAdd")
         Session.Enter(screen, "cmbBranchID", "CN01")
         Session.Enter(screen, "cmbDepartID", "TFAD")
         Session.Enter(screen, "cmbiData", "1")
-        Session.Enter(screen, "txtMemo1", "Kiểm kê thử")
+        Session.Enter(screen, "txtMemo1", memo)
         Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabDetail")
         tabs.GetType().GetMethod("RaiseHeaderButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(tabs, {tabs.CustomHeaderButtons(0)})
         Session.Press(screen, "btnGet")
         Using Session.Answer(DialogResult.OK)
             Session.Press(screen, "btnSave")
         End Using
-        Dim saved = Query("SELECT r.RecordID, a.AssetID, i.FaAmt - i.DepAmt FROM FA_tblRecord r JOIN FA_tblRecordItem i ON i.MRowID = r.MRowID JOIN FA_tblAssetList a ON a.CardID = i.CardID WHERE r.DepartID = 'TFAD' AND r.Memo1 = N'Kiểm kê thử'")
-        Assert.Equal("TFA-07C 2000000", saved.Rows(0)(1) & " " & CDec(saved.Rows(0)(2)).ToString("0"))
+        Dim number = Session.Find(Of Control)(screen, "txtRecordID").Text
+        screen.Close()
+        Return number
+    End Function
+
+    ' Two counts saved one after the other: the second takes the number after the first's (FST's AP_tblEntryMap row).
+    <Fact>
+    Public Sub AssetCount_ASecondCountTakesTheNextNumber()
+        Query("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, IsDepartment) VALUES ('TFAD', N'Phòng thử', 1)")
+        Dim numbers = {Counted("Kiểm kê 1"), Counted("Kiểm kê 2")}
+        Assert.Equal(numbers, Query("SELECT RecordID FROM FA_tblRecord WHERE Memo1 LIKE N'Kiểm kê _' ORDER BY RecordID").Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
+        Assert.Equal(CInt(Right(numbers(0), 4)) + 1, CInt(Right(numbers(1), 4)))
         Query("DELETE FROM FA_tblRecord WHERE DepartID = 'TFAD'")
     End Sub
 
@@ -230,6 +254,15 @@ Public Class FATests
     ' card), save; the screen reloads the voucher's lines from the database: its number (an opening balance is an FA voucher marked FB)
     ' and each line's asset, cost and depreciation.
     Private Shared Function EntrySaved(code As String, assetID As String, faAmt As Integer, depAmt As Integer) As String
+        Dim screen = Entered(code, assetID, faAmt, depAmt)
+        Dim grid = Session.Find(Of GridView)(screen, "dgvDetail")
+        Dim saved = CStr(Query("SELECT CONCAT(LEFT(DocumentID, 2), '/', SysID) FROM GA_tblEntry WHERE MRowID = '" & Session.Find(Of Control)(screen, "txtMRowID").Text & "'").Rows(0)(0)) & ":" & String.Concat(Enumerable.Range(0, grid.RowCount).
+            Select(Function(i) " " & grid.GetRowCellValue(i, "AssetID") & " " & CDec(grid.GetRowCellValue(i, "FaAmt")).ToString("0") & " " & CDec(grid.GetRowCellValue(i, "DepAmt")).ToString("0")))
+        screen.Close()
+        Return saved
+    End Function
+
+    Private Shared Function Entered(code As String, assetID As String, faAmt As Integer, depAmt As Integer) As Form
         Dim screen = Session.Open(code)
         Session.Press(screen, "btnAdd")
         Session.Enter(screen, "cmbBranchID", "CN01")
@@ -243,10 +276,7 @@ Public Class FATests
         Using Session.Answer(DialogResult.OK)
             Session.Press(screen, "btnSave")
         End Using
-        Dim saved = CStr(Query("SELECT CONCAT(LEFT(DocumentID, 2), '/', SysID) FROM GA_tblEntry WHERE MRowID = '" & Session.Find(Of Control)(screen, "txtMRowID").Text & "'").Rows(0)(0)) & ":" & String.Concat(Enumerable.Range(0, grid.RowCount).
-            Select(Function(i) " " & grid.GetRowCellValue(i, "AssetID") & " " & CDec(grid.GetRowCellValue(i, "FaAmt")).ToString("0") & " " & CDec(grid.GetRowCellValue(i, "DepAmt")).ToString("0")))
-        screen.Close()
-        Return saved
+        Return screen
     End Function
 
     <Fact>
@@ -279,8 +309,9 @@ Public Class FATests
             Session.Press(screen, "btnSave")
         End Using
         screen.Close()
-        Dim saved = Query("SELECT e.SysID, d.DepAmt, d.DepLife FROM GA_tblEntry e JOIN FA_tblEntryDetail d ON d.MRowID = e.MRowID WHERE d.CardID = 'TFB3' AND e.DocumentDate >= '" & PeriodStart().ToString("yyyy-MM-dd") & "'")
+        Dim saved = Query("SELECT e.SysID, d.DepAmt, d.DepLife, e.MRowID FROM GA_tblEntry e JOIN FA_tblEntryDetail d ON d.MRowID = e.MRowID WHERE d.CardID = 'TFB3' AND e.DocumentDate >= '" & PeriodStart().ToString("yyyy-MM-dd") & "'")
         Assert.Equal("Dep 100000 1", saved.Rows(0)(0) & " " & CDec(saved.Rows(0)(1)).ToString("0") & " " & saved.Rows(0)(2))
+        Assert.Equal({"711 100000 0", "2141 0 100000"}, Ledger(CStr(saved.Rows(0)(3))))
         Dim again As New FA_clsAdjust With {.PeriodID = JS_PeriodID, .BranchID = "CN01", .iData = 1}
         again.DetailDep()
         Assert.Empty(again.DetailData.Select("CardID = 'TFB3'"))
@@ -312,9 +343,15 @@ Public Class FATests
     ' FE: the picker (btnGet) offers each listed cost's month share; the picked lines save on the voucher.
     <Fact>
     Public Sub PreCostAllocation_PicksTheMonthsShare_AndSavesIt()
-        Query("DELETE FROM FA_tblPreCostAllo WHERE PreRowID = 'TFAP3'")
-        Query("DELETE FROM FA_tblPreCostList WHERE RowID = 'TFAP3'")
-        Query("INSERT INTO FA_tblPreCostList (RowID, BranchID, PeriodID, PreAcctID, AlloAcctID, PreAmt, PreLife, Remark1) VALUES ('TFAP3', 'CN01', '" & JS_PeriodID & "', '242', '642', 1200000, 12, N'Thuê văn phòng')")
+        AlloEntered("TFAP3", "242").Close()
+        Dim saved = Query("SELECT e.TransID, a.AlloAmt FROM FA_tblPreCostAllo a JOIN GA_tblEntry e ON e.MRowID = a.MRowID WHERE a.PreRowID = 'TFAP3'")
+        Assert.Equal("FE 100000", saved.Rows(0)(0) & " " & CDec(saved.Rows(0)(1)).ToString("0"))
+    End Sub
+
+    Private Shared Function AlloEntered(preRowID As String, preAcctID As String) As Form
+        Query("DELETE FROM FA_tblPreCostAllo WHERE PreRowID = '" & preRowID & "'")
+        Query("DELETE FROM FA_tblPreCostList WHERE RowID = '" & preRowID & "'")
+        Query("INSERT INTO FA_tblPreCostList (RowID, BranchID, PeriodID, PreAcctID, AlloAcctID, PreAmt, PreLife, Remark1) VALUES ('" & preRowID & "', 'CN01', '" & JS_PeriodID & "', '" & preAcctID & "', '642', 1200000, 12, N'Thuê văn phòng')")
         Dim screen = Session.Open("FE")
         Session.Press(screen, "btnAdd")
         Session.Enter(screen, "cmbBranchID", "CN01")
@@ -335,9 +372,24 @@ Public Class FATests
         Using Session.Answer(DialogResult.OK)
             Session.Press(screen, "btnSave")
         End Using
+        Return screen
+    End Function
+
+    ' FA, FB and FE print their voucher as a journal voucher (GJ1 over GA_prtEntry1): the lines that the save wrote from the voucher's
+    ' own lines, the asset's cost account (or the allocation account) with the amount entered.
+    <Theory>
+    <InlineData("FA", "2113", "500000")>
+    <InlineData("FB", "2141", "400000")>
+    <InlineData("FE", "2428", "100000")>
+    Public Sub Voucher_PrintsItsJournalLinesIntoThePreview(code As String, account As String, amount As String)
+        PlacedCard("TFB9", "TFB-09")
+        Dim screen = If(code = "FE", AlloEntered("TFAP9", "2428"), Entered(code, "TFB-09", 500000, 400000))
+        Dim number = CStr(Query("SELECT DocumentID FROM GA_tblEntry WHERE MRowID = '" & Session.Find(Of Control)(screen, "txtMRowID").Text & "'").Rows(0)(0))
+        Session.Press(screen, "btnPrint")
+        Dim preview = screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Last()
+        Assert.Equal("GJ1", preview.ParaFR.ReportID)
+        Assert.Single(Session.Printed(preview), Function(l) l.StartsWith(number & " ") AndAlso l.Contains(" " & account & " ") AndAlso l.Replace(",", "").Contains(" " & amount))
         screen.Close()
-        Dim saved = Query("SELECT e.TransID, a.AlloAmt FROM FA_tblPreCostAllo a JOIN GA_tblEntry e ON e.MRowID = a.MRowID WHERE a.PreRowID = 'TFAP3'")
-        Assert.Equal("FE 100000", saved.Rows(0)(0) & " " & CDec(saved.Rows(0)(1)).ToString("0"))
     End Sub
 
     ' FC: the period's run lists each listed cost's month share and saves them as one FE voucher marked FC.
@@ -395,6 +447,8 @@ Public Class FATests
         Using Session.Answer(DialogResult.OK)
             Session.Press(screen, "btnSave")
         End Using
+        ' Its journal: the depreciation and what is left against the cost, the customer against the sale and its VAT.
+        Assert.Equal({"2141 1000000 0", "811 2000000 0", "2113 0 3000000", "131 1100000 0", "7111 0 1000000", "33311 0 100000"}, Ledger(Session.Find(Of Control)(screen, "txtMRowID").Text))
         Dim saved = Query("SELECT CONCAT(LEFT(e.DocumentID, 2), ' ', e.ObjectID, ' ', f.DebtObjID, ' ', f.DebtAcctID, ' ', e.OrglID, ' ', ROUND(e.OrglRate)) FROM GA_tblEntry e JOIN FA_tblEntry f ON f.MRowID = e.MRowID WHERE e.MRowID = '" & Session.Find(Of Control)(screen, "txtMRowID").Text & "'")
         Assert.Equal("FS TFAKH TFAKH 131 VND 1: TFS-01 1000000 1100000", saved.Rows(0)(0) & ":" & String.Concat(Enumerable.Range(0, grid.RowCount).
             Select(Function(i) " " & grid.GetRowCellValue(i, "AssetID") & " " & CDec(grid.GetRowCellValue(i, "BaseAmt")).ToString("0") & " " & CDec(grid.GetRowCellValue(i, "BaseAmtAftVat")).ToString("0"))))
@@ -427,6 +481,8 @@ Public Class FATests
         Using Session.Answer(DialogResult.OK)
             Session.Press(screen, "btnSave")
         End Using
+        ' Its journal: a purchase the other way round, the vendor against the asset's cost and the VAT.
+        Assert.Equal({"2113 0 2000000", "33311 0 200000", "331 2200000 0"}, Ledger(Session.Find(Of Control)(screen, "txtMRowID").Text))
         Dim saved = Query("SELECT CONCAT(LEFT(e.DocumentID, 2), ' ', e.ObjectID, ' ', f.DebtAcctID, ' ', e.OrglID, ' ', ROUND(e.OrglRate)) FROM GA_tblEntry e JOIN FA_tblEntry f ON f.MRowID = e.MRowID WHERE e.MRowID = '" & Session.Find(Of Control)(screen, "txtMRowID").Text & "'")
         Assert.Equal("FT TFANCC 331 VND 1: TFT-01 2000000 2200000", saved.Rows(0)(0) & ":" & String.Concat(Enumerable.Range(0, grid.RowCount).
             Select(Function(i) " " & grid.GetRowCellValue(i, "AssetID") & " " & CDec(grid.GetRowCellValue(i, "BaseAmt")).ToString("0") & " " & CDec(grid.GetRowCellValue(i, "BaseAmtAftVat")).ToString("0"))))

@@ -1,5 +1,6 @@
 -- Prepaid-cost allocation vouchers (FE, FC), the asset count (FST) and the depreciation run (FP), on FA_Entry's vouchers.
 
+-- An asset count: TransID (always FST) and iClosed are what the entry map (AP_tblEntryMap: numbering, dashboard) reads of it.
 CREATE TABLE FA_tblRecord (
     MRowID     VARCHAR(20)  NOT NULL PRIMARY KEY,
     RecordID   VARCHAR(50)  NOT NULL DEFAULT '',
@@ -11,6 +12,7 @@ CREATE TABLE FA_tblRecord (
     iData      TINYINT UNSIGNED NOT NULL DEFAULT 1,
     iApp       TINYINT UNSIGNED NOT NULL DEFAULT 3,
     iClosed    TINYINT UNSIGNED NOT NULL DEFAULT 0,
+    TransID    VARCHAR(10)  NOT NULL DEFAULT 'FST',
     CreatorID  VARCHAR(20)  NOT NULL DEFAULT ''
 );
 

@@ -209,9 +209,11 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 INSERT INTO AP_tblCombo (ComboID, ColField, ColCaption, ColWidth, ColIndex) VALUES
 ('AssetID', 'AssetID', N'Mã', 80, 0), ('AssetID', 'AssetName1', N'Tài sản', 200, 1);
 
--- FA's vouchers stand in the general journal: the auto-number and the duplicate check look them up there.
+-- FA's vouchers stand in the general journal, the asset count (FST) in FA_tblRecord: the auto-number and the duplicate check look
+-- them up there.
 INSERT INTO AP_tblEntryMap (TransID, TblName, IDName, DateName) VALUES
 ('FN', 'GA_tblEntry', 'DocumentID', 'DocumentDate'), ('FT', 'GA_tblEntry', 'DocumentID', 'DocumentDate'),
 ('FA', 'GA_tblEntry', 'DocumentID', 'DocumentDate'), ('FB', 'GA_tblEntry', 'DocumentID', 'DocumentDate'),
 ('FS', 'GA_tblEntry', 'DocumentID', 'DocumentDate'), ('FP', 'GA_tblEntry', 'DocumentID', 'DocumentDate'),
-('FE', 'GA_tblEntry', 'DocumentID', 'DocumentDate'), ('FC', 'GA_tblEntry', 'DocumentID', 'DocumentDate');
+('FE', 'GA_tblEntry', 'DocumentID', 'DocumentDate'), ('FC', 'GA_tblEntry', 'DocumentID', 'DocumentDate'),
+('FST', 'FA_tblRecord', 'RecordID', 'RecordDate');
