@@ -633,4 +633,22 @@ Public Class OMTests
         Dim lines = Session.Find(Of GridView)(screen, "dgbItemF")
         Assert.Equal("T8OR-9 " & Item & " 30", picker.Text & " " & lines.GetRowCellValue(0, "FItemID") & " " & CDec(lines.GetRowCellValue(0, "QtyUM1")).ToString("0.##"))
     End Sub
+
+    ' OE on a database with no vendor yet: Add starts a new document, the vendor list empty but with its columns.
+    <Fact>
+    Public Sub Material_AddsWithNoVendorYet()
+        Dim vendors = Rows("SELECT ObjectID FROM CL_tblObjectList WHERE IsVendor = 1")
+        Exec("UPDATE CL_tblObjectList SET IsVendor = 0 WHERE IsVendor = 1")
+        Try
+            JS_dtObject = Nothing
+            Dim screen = Session.Open("OE")
+            Session.Press(screen, "btnAdd")
+            Assert.True(Session.Find(Of Button)(screen, "btnSave").Enabled)
+            Dim listed = CType(Session.Find(Of JS_Search)(screen, "slkObjectID").DataSource, DataTable)
+            Assert.Equal("0 True", listed.Rows.Count & " " & listed.Columns.Contains("ObjectID"))
+        Finally
+            If vendors.Length > 0 Then Exec("UPDATE CL_tblObjectList SET IsVendor = 1 WHERE ObjectID IN ('" & String.Join("', '", vendors) & "')")
+            JS_dtObject = Nothing
+        End Try
+    End Sub
 End Class

@@ -53,7 +53,7 @@ Public Class WM_frmNormCost
         End With
         With New CL_slkItemList
             .SearchX = TryCast(dgvItem.Columns("ItemID").ColumnEdit, JS_SearchX)
-            .DataSet(JS_Data.JS_Linq2Table(From row In JS_Common.JS_dtItem Where {2, 7, 9}.Contains(row.Field(Of Byte)("iItem")) Select row, JS_Common.JS_dtItem))
+            .DataSet(JS_Data.JS_Linq2Table((From row In JS_Common.JS_dtItem Where {2, 7, 9}.Contains(row.Field(Of Byte)("iItem")) Select row), JS_Common.JS_dtItem))
         End With
         With New CL_slkItemColor
             .SearchX = TryCast(dgvItem.Columns("ColorID").ColumnEdit, JS_SearchX)

@@ -19,18 +19,6 @@ Public Module JS_Data
         Return dt.Clone
     End Function
     ''' <summary>
-    ''' The same for a query written "Select row, dt" without brackets, which VB reads as one query
-    ''' that selects each row together with its table: the rows selected (an empty table when there are none).
-    ''' </summary>
-    Public Function JS_Linq2Table(Of T)(ByVal qry As EnumerableRowCollection(Of T)) As DataTable
-        Dim props = GetType(T).GetProperties()
-        Dim pRow = props.First(Function(p) p.PropertyType Is GetType(DataRow))
-        Dim items = qry.ToList()
-        If items.Count > 0 Then Return items.Select(Function(x) CType(pRow.GetValue(x), DataRow)).CopyToDataTable()
-        ' The selected table stands in each item only, so with no item there are no columns to copy.
-        Return New DataTable
-    End Function
-    ''' <summary>
     ''' Tìm vị trí bắt đầu của giá trị trong 1 bảng dữ liệu
     ''' </summary>
     ''' <param name="data">Bảng dữ liệu cần tìm.</param>

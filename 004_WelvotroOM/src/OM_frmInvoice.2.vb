@@ -18,15 +18,15 @@ Partial Public Class OM_frmInvoice
             .Search = Me.slkObjectID
             ' Both pickers filter the same shared object table. Vendors go to the object search
             ' and employees to the staff search.
-            .DataSet(JS_Data.JS_Linq2Table(From row In JS_Common.JS_dtObject
+            .DataSet(JS_Data.JS_Linq2Table((From row In JS_Common.JS_dtObject
                                            Where row.Field(Of Boolean)("IsVendor")
-                                           Select row, JS_Common.JS_dtObject))
+                                           Select row), JS_Common.JS_dtObject))
         End With
         With cmbStaffList
             .Search = Me.slkStaffID
-            .DataSet(JS_Data.JS_Linq2Table(From row In JS_Common.JS_dtObject
+            .DataSet(JS_Data.JS_Linq2Table((From row In JS_Common.JS_dtObject
                                            Where row.Field(Of Boolean)("IsEmployee")
-                                           Select row, JS_Common.JS_dtObject))
+                                           Select row), JS_Common.JS_dtObject))
         End With
 
         If Me.IsShowed Then Exit Sub
@@ -134,18 +134,18 @@ Partial Public Class OM_frmInvoice
 
         With cmbDebtAcctList
             .Combo = Me.cmbDebtAcctID
-            .DataSet(JS_Data.JS_Linq2Table(From row In JS_Common.JS_dtAcct
+            .DataSet(JS_Data.JS_Linq2Table((From row In JS_Common.JS_dtAcct
                                            Where {2, 3}.Contains(row.Field(Of Byte)("iAccount"))
-                                           Select row, JS_Common.JS_dtAcct))
+                                           Select row), JS_Common.JS_dtAcct))
         End With
 
         Dim cmbVatAcctList As New CL_cmbAccountList
 
         With cmbVatAcctList
             .Combo = Me.cmbVatAcctID
-            .DataSet(JS_Data.JS_Linq2Table(From row In JS_Common.JS_dtAcct
+            .DataSet(JS_Data.JS_Linq2Table((From row In JS_Common.JS_dtAcct
                                            Where row.Field(Of Byte)("iAccount") = 4
-                                           Select row, JS_Common.JS_dtAcct))
+                                           Select row), JS_Common.JS_dtAcct))
         End With
 
         With New CL_cmbPaymentList

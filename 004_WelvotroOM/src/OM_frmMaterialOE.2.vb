@@ -19,9 +19,9 @@ Partial Public Class OM_frmMaterialOE
         Dim combo As New CL_slkObjectList
         With combo
             .Search = Me.slkObjectID
-            .DataSet(JS_Data.JS_Linq2Table(From row In JS_Common.JS_dtObject
+            .DataSet(JS_Data.JS_Linq2Table((From row In JS_Common.JS_dtObject
                                            Where row.Field(Of Boolean)("IsVendor")
-                                           Select row, JS_Common.JS_dtObject))
+                                           Select row), JS_Common.JS_dtObject))
         End With
         ' The handler is attached only while IsShowed is false. The handler calls this same method
         ' again, so without this guard every refresh would add one more handler and the reloads

@@ -165,7 +165,7 @@ ShowResult:
             .ComboX = TryCast(dgvItem.Columns("IvmAcctID").ColumnEdit, JS_ComboX)
             ' Only accounts with iAccount 0 or 5 are offered.
             .DataSet(JS_Data.JS_Linq2Table _
-                    (From row In JS_dtAcct Where {0, 5}.Contains(row.Field(Of Byte)("iAccount")) Select row, JS_dtAcct))
+                    ((From row In JS_dtAcct Where {0, 5}.Contains(row.Field(Of Byte)("iAccount")) Select row), JS_dtAcct))
         End With
 
         Dim StoreZ3 As New CL_cmbStoreList
@@ -178,13 +178,13 @@ ShowResult:
             ' StoreID1 offers only stores with iStore 2. StoreID2 offers stores with iStore 0, 1,
             ' 6, 7 or 8.
             .DataSet(JS_Data.JS_Linq2Table _
-                    (From row In JS_dtStore Where row.Field(Of Byte)("iStore") = 2 Select row, JS_dtStore))
+                    ((From row In JS_dtStore Where row.Field(Of Byte)("iStore") = 2 Select row), JS_dtStore))
         End With
         With StoreZ4
             .IsAllow = True
             .ComboX = Store24
             .DataSet(JS_Data.JS_Linq2Table _
-                    (From row In JS_dtStore Where {0, 1, 6, 7, 8}.Contains(row.Field(Of Byte)("iStore")) Select row, JS_dtStore))
+                    ((From row In JS_dtStore Where {0, 1, 6, 7, 8}.Contains(row.Field(Of Byte)("iStore")) Select row), JS_dtStore))
         End With
 
     End Sub

@@ -25,7 +25,7 @@ Partial Public Class OM_frmOrder
             .Combo = cmbStoreID
             ' The header store list holds only stores with iStore 2. The line grid's store list
             ' holds only iStore 0 or 1, so the two lists never share a store.
-            .DataSet(JS_Data.JS_Linq2Table(From row In JS_dtStore Where row.Field(Of Byte)("iStore") = 2 Select row, JS_dtStore))
+            .DataSet(JS_Data.JS_Linq2Table((From row In JS_dtStore Where row.Field(Of Byte)("iStore") = 2 Select row), JS_dtStore))
         End With
         With New CL_cmbPMStage
             .Combo = cmbStageID
@@ -243,7 +243,7 @@ p100:
             Dim cmb As JS_ComboX = TryCast(dgbItemF.Columns("StoreID").ColumnEdit, JS_ComboX)
             .IsAllow = False
             .ComboX = cmb
-            .DataSet(JS_Data.JS_Linq2Table(From row In JS_dtStore Where {0, 1}.Contains(row.Field(Of Byte)("iStore")) Select row, JS_dtStore))
+            .DataSet(JS_Data.JS_Linq2Table((From row In JS_dtStore Where {0, 1}.Contains(row.Field(Of Byte)("iStore")) Select row), JS_dtStore))
         End With
         'Combo VerID x ItemID
         With New CL_cmbPMVer
@@ -264,7 +264,7 @@ p100:
             Dim cmb As JS_ComboX = TryCast(dgbItemF.Columns("VatID").ColumnEdit, JS_ComboX)
             .ComboX = cmb
             ' Only VAT rows with both IsOutput and IsAftVat False are offered for item lines.
-            .DataSet(JS_Data.JS_Linq2Table(From row In JS_dtVat Where row.Field(Of Boolean)("IsOutput") = False AndAlso row.Field(Of Boolean)("IsAftVat") = False Select row, JS_dtVat))
+            .DataSet(JS_Data.JS_Linq2Table((From row In JS_dtVat Where row.Field(Of Boolean)("IsOutput") = False AndAlso row.Field(Of Boolean)("IsAftVat") = False Select row), JS_dtVat))
         End With
     End Sub
     ''' <summary>

@@ -348,7 +348,7 @@ ErrorHandle:
             .IsAllow = False
             .ComboX = cmb
             ' The materials grid offers only stores whose iStore is 0, 1 or 7.
-            .DataSet(JS_Data.JS_Linq2Table(From row In JS_Common.JS_dtStore Where {0, 1, 7}.Contains(row.Field(Of Byte)("iStore")) Select row, JS_Common.JS_dtStore))
+            .DataSet(JS_Data.JS_Linq2Table((From row In JS_Common.JS_dtStore Where {0, 1, 7}.Contains(row.Field(Of Byte)("iStore")) Select row), JS_Common.JS_dtStore))
         End With
     End Sub
 

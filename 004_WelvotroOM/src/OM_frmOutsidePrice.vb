@@ -194,7 +194,7 @@ Public Class OM_frmOutsidePrice
             Dim _SearchX As JS_SearchX = TryCast(dgvItem.Columns("ItemID").ColumnEdit, JS_SearchX)
             .SearchX = _SearchX
             ' Only items whose iItem is 7 or 8 are offered.
-            .DataSet(JS_Data.JS_Linq2Table(From row In JS_Common.JS_dtItem Where {7, 8}.Contains(row.Field(Of Byte)("iItem")) Select row, JS_Common.JS_dtItem))
+            .DataSet(JS_Data.JS_Linq2Table((From row In JS_Common.JS_dtItem Where {7, 8}.Contains(row.Field(Of Byte)("iItem")) Select row), JS_Common.JS_dtItem))
         End With
 
         ' Load Data vao Combox Mau Sac
@@ -324,7 +324,7 @@ L_ItemNew:
             Dim _SearchX As JS_SearchX = TryCast(dgvObj.Columns("ObjectID").ColumnEdit, JS_SearchX)
             .SearchX = _SearchX
             ' Only objects flagged IsVendor are offered.
-            .DataSet(JS_Data.JS_Linq2Table(From row In JS_Common.JS_dtObject Where row.Field(Of Boolean)("IsVendor") Select row, JS_Common.JS_dtObject))
+            .DataSet(JS_Data.JS_Linq2Table((From row In JS_Common.JS_dtObject Where row.Field(Of Boolean)("IsVendor") Select row), JS_Common.JS_dtObject))
         End With
     End Sub
 

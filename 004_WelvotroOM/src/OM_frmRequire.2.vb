@@ -12,9 +12,9 @@ Partial Public Class OM_frmRequire
             ' Only rows flagged IsVendor are offered. Field(Of Boolean) throws if IsVendor is
             ' DBNull.
             .DataSet(JS_Data.JS_Linq2Table( _
-                     From row As DataRow In JS_Common.JS_dtObject _
+                     (From row As DataRow In JS_Common.JS_dtObject _
                      Where row.Field(Of Boolean)("IsVendor") _
-                     Select row, _
+                     Select row), _
                      JS_Common.JS_dtObject))
         End With
 
@@ -39,9 +39,9 @@ Partial Public Class OM_frmRequire
             ' Only items whose iItem is 7 or 8 are offered. Field(Of Byte) throws if the column
             ' holds another type or DBNull.
             .DataSet(JS_Data.JS_Linq2Table( _
-                     From row As DataRow In JS_Common.JS_dtItem _
+                     (From row As DataRow In JS_Common.JS_dtItem _
                      Where {7, 8}.Contains(row.Field(Of Byte)("iItem")) _
-                     Select row, _
+                     Select row), _
                      JS_Common.JS_dtItem))
         End With
 

@@ -175,13 +175,13 @@ Partial Public Class OM_frmReturn
             .Combo = cmbDebtAcctID
             ' Debit accounts are those with iAccount 2 or 3. iAccount must be a Byte column, or
             ' Field(Of Byte) throws.
-            .DataSet(JS_Data.JS_Linq2Table(From row In JS_Common.JS_dtAcct Where {2, 3}.Contains(row.Field(Of Byte)("iAccount")) Select row, JS_Common.JS_dtAcct))
+            .DataSet(JS_Data.JS_Linq2Table((From row In JS_Common.JS_dtAcct Where {2, 3}.Contains(row.Field(Of Byte)("iAccount")) Select row), JS_Common.JS_dtAcct))
         End With
 
         Dim cmbVatAcct As New CL.CL_cmbAccountList
         With cmbVatAcct
             .Combo = cmbVatAcctID
-            .DataSet(JS_Data.JS_Linq2Table(From row In JS_Common.JS_dtAcct Where row.Field(Of Byte)("iAccount") = 4 Select row, JS_Common.JS_dtAcct))
+            .DataSet(JS_Data.JS_Linq2Table((From row In JS_Common.JS_dtAcct Where row.Field(Of Byte)("iAccount") = 4 Select row), JS_Common.JS_dtAcct))
         End With
 
         Dim cmbExpAcct As New Welvotro.CL.CL_cmbAccountList
@@ -189,7 +189,7 @@ Partial Public Class OM_frmReturn
             .Combo = cmbExpAcctID
             ' AccountID must not be null in any row, or StartsWith throws on the Nothing returned
             ' by Field(Of String).
-            .DataSet(JS_Data.JS_Linq2Table(From row In JS_Common.JS_dtAcct Where row.Field(Of String)("AccountID").StartsWith("627") Select row, JS_Common.JS_dtAcct))
+            .DataSet(JS_Data.JS_Linq2Table((From row In JS_Common.JS_dtAcct Where row.Field(Of String)("AccountID").StartsWith("627") Select row), JS_Common.JS_dtAcct))
         End With
 
         Dim cmbProj As New Welvotro.CL.CL_slkProjList

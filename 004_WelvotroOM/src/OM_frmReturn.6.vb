@@ -101,11 +101,11 @@ Err_Line:
             .IsAllow = True
             .ComboX = TryCast(dgvItemS.Columns("StoreID").ColumnEdit, JS_ComboX)
             ' Only stores whose iStore is 0 or 1 can be picked for scrap rows.
-            .DataSet(JS_Linq2Table(From row As DataRow In JS_dtStore Where New Integer() {0, 1}.Contains(row.Field(Of Byte)("iStore")) Select row, JS_dtStore))
+            .DataSet(JS_Linq2Table((From row As DataRow In JS_dtStore Where New Integer() {0, 1}.Contains(row.Field(Of Byte)("iStore")) Select row), JS_dtStore))
         End With
         With New CL_cmbAccountList
             .ComboX = TryCast(dgvItemS.Columns("IvmAcctID").ColumnEdit, JS_ComboX)
-            .DataSet(JS_Linq2Table(From row In JS_dtAcct Where row.Field(Of Byte)("iAccount") = 5 Select row, JS_dtAcct))
+            .DataSet(JS_Linq2Table((From row In JS_dtAcct Where row.Field(Of Byte)("iAccount") = 5 Select row), JS_dtAcct))
         End With
         With New CL_cmbAccountList
             .ComboX = TryCast(dgvItemS.Columns("OffAcctID").ColumnEdit, JS_ComboX)

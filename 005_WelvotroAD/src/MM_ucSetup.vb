@@ -36,18 +36,18 @@ Public Class MM_ucSetup
         With oStoreList
             .IsAllow = False
             .ComboX = TryCast(dgvSetupMM.Columns("StoreID").ColumnEdit, JS_ComboX)
-            .DataSet(JS_Data.JS_Linq2Table(From row In JS_Common.JS_dtStore Where row.Field(Of Byte)("iStore") = 3 Select row, JS_Common.JS_dtStore))
+            .DataSet(JS_Data.JS_Linq2Table((From row In JS_Common.JS_dtStore Where row.Field(Of Byte)("iStore") = 3 Select row), JS_Common.JS_dtStore))
         End With
         'Acct: lấy các tài khoản chi phí
         Dim oAcctList As New CL_cmbAccountList
         With oAcctList
             .ComboX = TryCast(dgvSetupMM.Columns("OffAcctID").ColumnEdit, JS_ComboX)
-            .DataSet(JS_Data.JS_Linq2Table(From row In JS_Common.JS_dtAcct Where row.Field(Of Byte)("iAccount") = 8 Select row, JS_Common.JS_dtAcct))
+            .DataSet(JS_Data.JS_Linq2Table((From row In JS_Common.JS_dtAcct Where row.Field(Of Byte)("iAccount") = 8 Select row), JS_Common.JS_dtAcct))
         End With
         Dim oExpAcctList As New CL_cmbAccountList
         With oExpAcctList
             .ComboX = TryCast(dgvSetupMM.Columns("ExpAcctID").ColumnEdit, JS_ComboX)
-            .DataSet(JS_Data.JS_Linq2Table(From row In JS_Common.JS_dtAcct Where row.Field(Of String)("AccountID").StartsWith("621") Select row, JS_Common.JS_dtAcct))
+            .DataSet(JS_Data.JS_Linq2Table((From row In JS_Common.JS_dtAcct Where row.Field(Of String)("AccountID").StartsWith("621") Select row), JS_Common.JS_dtAcct))
         End With
         'Item Type
         Dim oHTME As JS_ComboX = TryCast(dgvSetupMM.Columns("IEModeID1").ColumnEdit, JS_ComboX)

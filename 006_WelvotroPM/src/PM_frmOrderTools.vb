@@ -43,9 +43,9 @@ Public Class PM_frmOrderTools
             ' item fills nothing.
             .SearchX = TryCast(Me.dgvItem.Columns("ToolsID").ColumnEdit, Libs.JS_SearchX)
             ' Only catalogue items whose iItem is above zero can be picked.
-            .DataSet(JS_Linq2Table(From row As DataRow In Libs.JS_Common.JS_dtItem _
+            .DataSet(JS_Linq2Table((From row As DataRow In Libs.JS_Common.JS_dtItem _
                                    Where row.Field(Of Byte)("iItem") > 0 _
-                                   Select row, _
+                                   Select row), _
                                    Libs.JS_Common.JS_dtItem))
         End With
     End Sub

@@ -34,12 +34,12 @@ Public Class DM_frmClean
             .Combo = cmbDebtAcctID
             ' Debt accounts are limited to iAccount 3. Offset accounts below are limited to 6 or
             ' 7.
-            .DataSet(JS_Data.JS_Linq2Table(From row In JS_dtAcct Where row.Field(Of Byte)("iAccount") = 3 Select row, JS_dtAcct))
+            .DataSet(JS_Data.JS_Linq2Table((From row In JS_dtAcct Where row.Field(Of Byte)("iAccount") = 3 Select row), JS_dtAcct))
         End With
 
         With New CL_cmbAccountList
             .Combo = cmbOffAcctID
-            .DataSet(JS_Data.JS_Linq2Table(From row In JS_dtAcct Where {6, 7}.Contains(CInt(row.Field(Of Byte)("iAccount"))) Select row, JS_dtAcct))
+            .DataSet(JS_Data.JS_Linq2Table((From row In JS_dtAcct Where {6, 7}.Contains(CInt(row.Field(Of Byte)("iAccount"))) Select row), JS_dtAcct))
         End With
 
         With New CL_slkProjList

@@ -51,27 +51,27 @@ Partial Public Class SM_frmDelivery
         With cmbAcct
             .ComboX = TryCast(dgvAcct.Columns("IvmAcctID").ColumnEdit, JS_ComboX)
             ' The inventory account list offers only accounts whose iAccount is 5 or 7.
-            .DataSet(JS_Data.JS_Linq2Table(From row In JS_Common.JS_dtAcct Where {5, 7}.Contains(row.Field(Of Byte)("iAccount")) Select row, JS_Common.JS_dtAcct))
+            .DataSet(JS_Data.JS_Linq2Table((From row In JS_Common.JS_dtAcct Where {5, 7}.Contains(row.Field(Of Byte)("iAccount")) Select row), JS_Common.JS_dtAcct))
         End With
         Dim cmbAccount1 As New CL_cmbAccountList()
         With cmbAccount1
             .ComboX = TryCast(dgvAcct.Columns("OffAcctID").ColumnEdit, JS_ComboX)
             ' Offset accounts must start with "6", excluding those starting with "62".
-            .DataSet(JS_Data.JS_Linq2Table(From row In JS_Common.JS_dtAcct Where row.Field(Of String)("AccountID").StartsWith("6") AndAlso Not row.Field(Of String)("AccountID").StartsWith("62") Select row, JS_Common.JS_dtAcct))
+            .DataSet(JS_Data.JS_Linq2Table((From row In JS_Common.JS_dtAcct Where row.Field(Of String)("AccountID").StartsWith("6") AndAlso Not row.Field(Of String)("AccountID").StartsWith("62") Select row), JS_Common.JS_dtAcct))
         End With
 
         Dim cmbAcct2 As New CL_cmbAccountList()
         With cmbAcct2
             .ComboX = TryCast(dgvAcct.Columns("SaleAcctID").ColumnEdit, JS_ComboX)
             ' Sales accounts are iAccount 6 or 7, plus any account starting with "3387".
-            .DataSet(JS_Data.JS_Linq2Table(From row In JS_Common.JS_dtAcct Where ({6, 7}.Contains(row.Field(Of Byte)("iAccount")) OrElse row.Field(Of String)("AccountID").StartsWith("3387")) Select row, JS_Common.JS_dtAcct))
+            .DataSet(JS_Data.JS_Linq2Table((From row In JS_Common.JS_dtAcct Where ({6, 7}.Contains(row.Field(Of Byte)("iAccount")) OrElse row.Field(Of String)("AccountID").StartsWith("3387")) Select row), JS_Common.JS_dtAcct))
         End With
 
         Dim cmbAcct3 As New CL_cmbAccountList()
         With cmbAcct3
             .ComboX = TryCast(dgvAcct.Columns("DisAcctID").ColumnEdit, JS_ComboX)
             ' Discount accounts are limited to those starting with "521".
-            .DataSet(JS_Data.JS_Linq2Table(From row In JS_Common.JS_dtAcct Where row.Field(Of String)("AccountID").StartsWith("521") Select row, JS_Common.JS_dtAcct))
+            .DataSet(JS_Data.JS_Linq2Table((From row In JS_Common.JS_dtAcct Where row.Field(Of String)("AccountID").StartsWith("521") Select row), JS_Common.JS_dtAcct))
         End With
 
         With TryCast(dgvAcct.Columns("ProjID").ColumnEdit, JS_SearchX)

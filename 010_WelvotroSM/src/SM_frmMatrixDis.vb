@@ -14,7 +14,7 @@ Public Class SM_frmMatrixDis
         With objLoad
             .SearchX = sChild
             ' Only rows with IsCustomer true are offered in the object lookup.
-            .DataSet(JS_Linq2Table(From row In JS_Common.JS_dtObject Where row.Field(Of Boolean)("IsCustomer") Select row, JS_Common.JS_dtObject))
+            .DataSet(JS_Linq2Table((From row In JS_Common.JS_dtObject Where row.Field(Of Boolean)("IsCustomer") Select row), JS_Common.JS_dtObject))
         End With
 
         ' Only the first call, made from Me_Load before the form is shown, attaches the handler.

@@ -329,7 +329,7 @@ Partial Public Class SM_frmOrder
             .ComboX = (ctrVat)
             ' Only VAT rows with IsOutput true are offered. Field(Of Boolean) throws if IsOutput
             ' is null in any row.
-            .DataSet(JS_Data.JS_Linq2Table(From row In JS_dtVat Where row.Field(Of Boolean)("IsOutput") Select row, JS_dtVat))
+            .DataSet(JS_Data.JS_Linq2Table((From row In JS_dtVat Where row.Field(Of Boolean)("IsOutput") Select row), JS_dtVat))
         End With
     End Sub
 #End Region

@@ -65,7 +65,7 @@ Partial Public Class SM_frmQuote
         With JS_cmbStoreList1
             .IsAllow = False
             .ComboX = TryCast(dgbItem.Columns("StoreID").ColumnEdit, JS_ComboX)
-            .DataSet(JS_Data.JS_Linq2Table(From row In JS_Common.JS_dtStore Where {2, 3, 4}.Contains(row.Field(Of Byte)("iStore")) = False Select row, JS_Common.JS_dtStore))
+            .DataSet(JS_Data.JS_Linq2Table((From row In JS_Common.JS_dtStore Where {2, 3, 4}.Contains(row.Field(Of Byte)("iStore")) = False Select row), JS_Common.JS_dtStore))
         End With
         '
         Dim JS_cmbItemUM1 As New CL.CL_cmbItemUM()
@@ -78,7 +78,7 @@ Partial Public Class SM_frmQuote
         Dim JS_cmbVat1 As New CL.CL_cmbVatList()
         With JS_cmbVat1
             .ComboX = TryCast(dgbItem.Columns("VatID").ColumnEdit, JS_ComboX)
-            .DataSet(JS_Data.JS_Linq2Table(From row In JS_Common.JS_dtVat Where row.Field(Of Boolean)("IsOutput") Select row, JS_Common.JS_dtVat))
+            .DataSet(JS_Data.JS_Linq2Table((From row In JS_Common.JS_dtVat Where row.Field(Of Boolean)("IsOutput") Select row), JS_Common.JS_dtVat))
         End With
 
     End Sub

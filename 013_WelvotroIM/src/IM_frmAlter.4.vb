@@ -53,9 +53,9 @@ Partial Public Class IM_frmAlter
             .ComboX = cbx
             ' Only accounts whose iAccount is 0 or 5 are listed.
             .DataSet(JS_Data.JS_Linq2Table( _
-                         From row As DataRow In JS_Common.JS_dtAcct _
+                         (From row As DataRow In JS_Common.JS_dtAcct _
                          Where {0, 5}.Contains(row.Field(Of Byte)("iAccount")) _
-                         Select row, JS_Common.JS_dtAcct))
+                         Select row), JS_Common.JS_dtAcct))
         End With
 
         'OffAcctID
@@ -66,10 +66,10 @@ Partial Public Class IM_frmAlter
             ' Only accounts whose iAccount is 0 or 7 are listed, and none whose AccountID starts
             ' with "622".
             .DataSet(JS_Data.JS_Linq2Table( _
-                 From row As DataRow In JS_Common.JS_dtAcct _
+                 (From row As DataRow In JS_Common.JS_dtAcct _
                  Where {0, 7}.Contains(row.Field(Of Byte)("iAccount")) _
                            AndAlso Not row.Field(Of String)("AccountID").StartsWith("622") _
-                 Select row, JS_Common.JS_dtAcct))
+                 Select row), JS_Common.JS_dtAcct))
         End With
 
         'Single
@@ -100,9 +100,9 @@ Partial Public Class IM_frmAlter
             .ComboX = TryCast(dgvExp.Columns("StoreID").ColumnEdit, JS_ComboX)
             ' Stores whose iStore is 2, 3, 4 or 9 are excluded.
             .DataSet(JS_Data.JS_Linq2Table( _
-         From row As DataRow In JS_Common.JS_dtStore _
+         (From row As DataRow In JS_Common.JS_dtStore _
          Where Not {2, 3, 4, 9}.Contains(row.Field(Of Byte)("iStore")) _
-         Select row, JS_Common.JS_dtStore))
+         Select row), JS_Common.JS_dtStore))
         End With
         'MachineID
         Dim EM2 = TryCast(dgvExp.Columns("MachineID").ColumnEdit, JS_SearchX)

@@ -149,9 +149,9 @@ Public Class IM_frmConfirm
             .Combo = cmbStoreID
             .DataSet(
                 JS_Data.JS_Linq2Table(
-                    From row As DataRow In JS_dtStore
+                    (From row As DataRow In JS_dtStore
                     Where Not ({2, 3, 4, 9}.Contains(row.Field(Of Byte)("iStore"))) AndAlso row.Field(Of Boolean)("IsConfirm")
-                    Select row,
+                    Select row),
                     JS_dtStore)
                 )
         End With

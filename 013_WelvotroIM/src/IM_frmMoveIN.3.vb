@@ -116,9 +116,9 @@ L0:
             .IsAllow = True
             .ComboX = TryCast(dgbItem.Columns("StoreID2").ColumnEdit, JS_ComboX)
             ' Stores whose iStore is 2, 3, 4 or 9 are not offered on the lines.
-            .DataSet(JS_Data.JS_Linq2Table(From row In JS_Common.JS_dtStore
+            .DataSet(JS_Data.JS_Linq2Table((From row In JS_Common.JS_dtStore
                                            Where Not {2, 3, 4, 9}.Contains(row.Field(Of Byte)("iStore"))
-                                           Select row, JS_Common.JS_dtStore))
+                                           Select row), JS_Common.JS_dtStore))
         End With
     End Sub
 

@@ -428,7 +428,7 @@ Partial Public Class IM_frmMoveIX
         With Account
             .ComboX = TryCast(dgvItem.Columns("IvmAcctID").ColumnEdit, JS_ComboX)
             ' Only accounts with iAccount 0 or 5 are offered.
-            .DataSet(JS_Linq2Table(From row In JS_dtAcct Where {0, 5}.Contains(row.Field(Of Byte)("iAccount")) Select row, JS_dtAcct))
+            .DataSet(JS_Linq2Table((From row In JS_dtAcct Where {0, 5}.Contains(row.Field(Of Byte)("iAccount")) Select row), JS_dtAcct))
         End With
 
         'StoreID
@@ -439,14 +439,14 @@ Partial Public Class IM_frmMoveIX
             .IsAllow = True
             .ComboX = TryCast(dgvItem.Columns("StoreID1").ColumnEdit, JS_ComboX)
             ' Source stores leave out iStore types 2, 3, 4 and 9.
-            .DataSet(JS_Linq2Table(From row In JS_dtStore Where Not {2, 3, 4, 9}.Contains(row.Field(Of Byte)("iStore")) Select row, JS_dtStore))
+            .DataSet(JS_Linq2Table((From row In JS_dtStore Where Not {2, 3, 4, 9}.Contains(row.Field(Of Byte)("iStore")) Select row), JS_dtStore))
         End With
 
         With cmbStore2
             .IsAllow = True
             .ComboX = TryCast(dgvItem.Columns("StoreID2").ColumnEdit, JS_ComboX)
             ' Destination stores are limited to iStore type 4, which the source list leaves out.
-            .DataSet(JS_Linq2Table(From row In JS_dtStore Where row.Field(Of Byte)("iStore") = 4 Select row, JS_dtStore))
+            .DataSet(JS_Linq2Table((From row In JS_dtStore Where row.Field(Of Byte)("iStore") = 4 Select row), JS_dtStore))
         End With
     End Sub
 

@@ -125,7 +125,7 @@ Partial Public Class IM_frmRecord
             .IsAllow = True
             .Combo = cmbStoreID
             ' Stores whose iStore is 2, 3 or 4 are left out of the list.
-            .DataSet(JS_Data.JS_Linq2Table(From row In JS_dtStore Where Not ({2, 3, 4}).Contains(row.Field(Of Byte)("iStore")) Select row, JS_dtStore))
+            .DataSet(JS_Data.JS_Linq2Table((From row In JS_dtStore Where Not ({2, 3, 4}).Contains(row.Field(Of Byte)("iStore")) Select row), JS_dtStore))
         End With
         With New AP_cmbSystemList
             .Combo = cmbiData

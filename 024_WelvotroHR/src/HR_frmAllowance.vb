@@ -53,16 +53,16 @@ Public Class HR_frmAllowance
         With New CL.CL_cmbAccountList
             .Combo = cmbSalaryAcctID
             ' The salary fund account list is limited to accounts whose code starts with 334.
-            .DataSet(JS_Data.JS_Linq2Table(From row In JS_Common.JS_dtAcct
+            .DataSet(JS_Data.JS_Linq2Table((From row In JS_Common.JS_dtAcct
                                            Where row.Field(Of String)("AccountID").StartsWith("334")
-                                           Select row, JS_Common.JS_dtAcct))
+                                           Select row), JS_Common.JS_dtAcct))
         End With
         With New CL.CL_cmbAccountList
             .Combo = cmbExpAcctID
             ' The expense account list keeps only accounts whose iAccount value is above 1.
-            .DataSet(JS_Data.JS_Linq2Table(From row In JS_Common.JS_dtAcct
+            .DataSet(JS_Data.JS_Linq2Table((From row In JS_Common.JS_dtAcct
                                            Where row.Field(Of Byte)("iAccount") > 1
-                                           Select row, JS_Common.JS_dtAcct))
+                                           Select row), JS_Common.JS_dtAcct))
         End With
         With New CL.CL_slkProjList()
             .Search = slkProjID

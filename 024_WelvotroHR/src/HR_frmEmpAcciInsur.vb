@@ -37,7 +37,7 @@ Public Class HR_frmEmpAcciInsur
         With New CL_slkObjectList
             .Search = slkObjectID
             ' Only objects marked IsVendor can be chosen as the insurer.
-            .DataSet(JS_Linq2Table(From row In JS_dtObject Where row.Field(Of Boolean)("IsVendor") Select row, JS_dtObject))
+            .DataSet(JS_Linq2Table((From row In JS_dtObject Where row.Field(Of Boolean)("IsVendor") Select row), JS_dtObject))
         End With
     End Sub
 

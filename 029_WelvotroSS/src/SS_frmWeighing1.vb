@@ -13,7 +13,7 @@ Public Class SS_frmWeighing1
         Dim cls As New CL.CL_slkObjectList
         With cls
             .Search = slkObjectID
-            .DataSet(JS_Linq2Table(From row In JS_dtObject Where row.Field(Of Boolean)("IsVendor") OrElse row.Field(Of Boolean)("IsCustomer") Select row, JS_dtObject))
+            .DataSet(JS_Linq2Table((From row In JS_dtObject Where row.Field(Of Boolean)("IsVendor") OrElse row.Field(Of Boolean)("IsCustomer") Select row), JS_dtObject))
         End With
         With New CL.CL_slkTruckList
             .Search = slkTruckID

@@ -267,9 +267,9 @@ Public Class YP_frmItemSheet1
         With clsslkItem
             .SearchX = cls00Item0
             ' Items are limited to iItem values 0, 7, 8 and 9.
-            .DataSet(JS_Linq2Table(From row In JS_dtItem
+            .DataSet(JS_Linq2Table((From row In JS_dtItem
                                        Where {0, 7, 8, 9}.Contains(CInt(row.Field(Of Byte)("iItem")))
-                                       Select row, JS_dtItem))
+                                       Select row), JS_dtItem))
         End With
 
         Dim cls00Item3 = TryCast(dgbDetail.Columns("StepID").ColumnEdit, JS_SearchX)
