@@ -304,7 +304,7 @@ Public Class GATests
                 Session.Press(screen, "btnPrint")
             End Using
             Dim shown = Session.Printed(screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single()).Select(Function(l) l.Split(" "c))
-            Assert.True(shown.Any(Function(r) r.Contains(c.Item1(1)) AndAlso r.Contains(c.Item2.ToString("#,##0.##"))), c.Item1(0) & " previews no row of " & c.Item1(1) & " " & c.Item2)
+            Assert.True(shown.Any(Function(r) r.Contains(c.Item1(1)) AndAlso r.Contains(c.Item2.ToString("0.##"))), c.Item1(0) & " previews no row of " & c.Item1(1) & " " & c.Item2)
         Next
     End Sub
 

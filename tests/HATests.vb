@@ -333,26 +333,26 @@ Public Class HATests
     <InlineData("HA41", 1, "FRHA41101", "16:00 HATW 7.5")>
     <InlineData("HA52", 1, "FRHA5201", "HAT1 Nhân viên 1  1 0 1")>
     <InlineData("HA58", 1, "FRHA58101", "HATW   8 7.5 -0.5 30 0")>
-    <InlineData("HA61", 1, "FRHA61101", "HAT1 Nhân viên 1  8 0 0 0 4,000,000 0 0 4,000,000")>
-    <InlineData("HA62", 1, "FRHA62101", "HAT1 Nhân viên 1  0 0 1,000,000 0 0 0 1,000,000 1,000,000")>
-    <InlineData("HA63", 1, "FRHA63101", "HAT1 Nhân viên 1  4,000,000 0 4,000,000 1,000,000 0 1,000,000 5,000,000")>
-    <InlineData("HA64", 1, "FRHA64101", "HATA Phụ cấp thử 200,000 200,000")>
-    <InlineData("HA65", 1, "FRHA65101", "HAT1 Nhân viên 1   0 0 0 120,000 5,000,000")>
-    <InlineData("HA71", 1, "FRHA71101", "HAT1 Nhân viên 1  1 5,000,000 300,000 0 0 0 120,000 0 5,000,000")>
-    <InlineData("HA72", 1, "FRHA72101", "HAT1 Nhân viên 1  1 5,000,000 300,000 0 0 0 120,000 0 5,000,000")>
-    <InlineData("HA75", 1, "FRHA7501", "HAT1 Nhân viên 1  0 1 5,000,000 300,000 0 0 120,000 0 5,000,000")>
-    <InlineData("HA73", 1, "FRHA73101", "HAT1 Nhân viên 1  0011  Ngân hàng thử 5,000,000")>
-    <InlineData("HA74", 1, "FRHA74101", "HAT2 Nhân viên 2  7,000,000")>
-    <InlineData("HA77", 1, "FRHA77101", "Q1 5,000,000 0")>
-    <InlineData("HA76", 1, "FRHA76101", "5,000,000 1,000,000 HAT2 Nhân viên 2")>
+    <InlineData("HA61", 1, "FRHA61101", "HAT1 Nhân viên 1  8 0 0 0 4000000 0 0 4000000")>
+    <InlineData("HA62", 1, "FRHA62101", "HAT1 Nhân viên 1  0 0 1000000 0 0 0 1000000 1000000")>
+    <InlineData("HA63", 1, "FRHA63101", "HAT1 Nhân viên 1  4000000 0 4000000 1000000 0 1000000 5000000")>
+    <InlineData("HA64", 1, "FRHA64101", "HATA Phụ cấp thử 200000 200000")>
+    <InlineData("HA65", 1, "FRHA65101", "HAT1 Nhân viên 1   0 0 0 120000 5000000")>
+    <InlineData("HA71", 1, "FRHA71101", "HAT1 Nhân viên 1  1 5000000 300000 0 0 0 120000 0 5000000")>
+    <InlineData("HA72", 1, "FRHA72101", "HAT1 Nhân viên 1  1 5000000 300000 0 0 0 120000 0 5000000")>
+    <InlineData("HA75", 1, "FRHA7501", "HAT1 Nhân viên 1  0 1 5000000 300000 0 0 120000 0 5000000")>
+    <InlineData("HA73", 1, "FRHA73101", "HAT1 Nhân viên 1  0011  Ngân hàng thử 5000000")>
+    <InlineData("HA74", 1, "FRHA74101", "HAT2 Nhân viên 2  7000000")>
+    <InlineData("HA77", 1, "FRHA77101", "Q1 5000000 0")>
+    <InlineData("HA76", 1, "FRHA76101", "5000000 1000000 HAT2 Nhân viên 2")>
     <InlineData("HA41", 2, "FRHA41201", "HAT1 Nhân viên 1  2 7.5")>
     <InlineData("HA58", 2, "FRHA58201", "HAT1 Nhân viên 1  1 8 7.5 -0.5 30 0")>
-    <InlineData("HA61", 2, "FRHA61201", "HAT1 Nhân viên 1  8 0 0 0 4,000,000 0 0 4,000,000")>
-    <InlineData("HA62", 2, "FRHA62201", "HAT1 Nhân viên 1  0 0 1,000,000 0 0 0 1,000,000 1,000,000")>
-    <InlineData("HA63", 2, "FRHA63201", "HAT1 Nhân viên 1  4,000,000 0 4,000,000 1,000,000 0 1,000,000 5,000,000")>
-    <InlineData("HA64", 2, "FRHA64201", "HAT1 Nhân viên 1  200,999 200,999")>
-    <InlineData("HA73", 2, "FRHA73201", "HAT1 Nhân viên 1  0011  Ngân hàng thử 1,500,000")>
-    <InlineData("HA74", 2, "FRHA74201", "HAT2 Nhân viên 2  2,500,000")>
+    <InlineData("HA61", 2, "FRHA61201", "HAT1 Nhân viên 1  8 0 0 0 4000000 0 0 4000000")>
+    <InlineData("HA62", 2, "FRHA62201", "HAT1 Nhân viên 1  0 0 1000000 0 0 0 1000000 1000000")>
+    <InlineData("HA63", 2, "FRHA63201", "HAT1 Nhân viên 1  4000000 0 4000000 1000000 0 1000000 5000000")>
+    <InlineData("HA64", 2, "FRHA64201", "HAT1 Nhân viên 1  200999 200999")>
+    <InlineData("HA73", 2, "FRHA73201", "HAT1 Nhân viên 1  0011  Ngân hàng thử 1500000")>
+    <InlineData("HA74", 2, "FRHA74201", "HAT2 Nhân viên 2  2500000")>
     Public Sub Prints_PreviewTheReportsRows(code As String, opt As Byte, template As String, expected As String)
         Batches()
         TimeRows()

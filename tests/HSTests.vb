@@ -324,23 +324,23 @@ Public Class HSTests
     ' of the code and previews the period's results, slips, allowances, goods, bonus and loans, HST2's 500,000 of product pay among them;
     ' HS37's advances (its second pay time, Giữa kỳ) the advance slip's 1,200,000.
     <Theory>
-    <InlineData("HS31", "HST1", "6,000,000")>
-    <InlineData("HS32", "HST1", "6,000,000")>
-    <InlineData("HS33", "HST2", "3,500,000")>
-    <InlineData("HS34", "HST2", "500,000")>
-    <InlineData("HS35", "HST2", "3,500,000")>
-    <InlineData("HS36", "HST1", "9,500,000")>
-    <InlineData("HS37", "HST1", "3,000,000")>
-    <InlineData("HS37", "HST1", "1,200,000", 2)>
-    <InlineData("HS40", "HST1", "5,000,000")>
-    <InlineData("HS41", "HST2", "250,000")>
-    <InlineData("HS42", "HST1", "3,000,000")>
-    <InlineData("HS69", "HST1", "12,000,000")>
-    <InlineData("HS81", "HST2", "120,000")>
-    <InlineData("HS82", "HST1", "1,800,000")>
-    <InlineData("HS87", "HST1", "10,650,000")>
-    <InlineData("HS88", "HST2", "500,000")>
-    <InlineData("HS89", "HST1", "9,500,000")>
+    <InlineData("HS31", "HST1", "6000000")>
+    <InlineData("HS32", "HST1", "6000000")>
+    <InlineData("HS33", "HST2", "3500000")>
+    <InlineData("HS34", "HST2", "500000")>
+    <InlineData("HS35", "HST2", "3500000")>
+    <InlineData("HS36", "HST1", "9500000")>
+    <InlineData("HS37", "HST1", "3000000")>
+    <InlineData("HS37", "HST1", "1200000", 2)>
+    <InlineData("HS40", "HST1", "5000000")>
+    <InlineData("HS41", "HST2", "250000")>
+    <InlineData("HS42", "HST1", "3000000")>
+    <InlineData("HS69", "HST1", "12000000")>
+    <InlineData("HS81", "HST2", "120000")>
+    <InlineData("HS82", "HST1", "1800000")>
+    <InlineData("HS87", "HST1", "10650000")>
+    <InlineData("HS88", "HST2", "500000")>
+    <InlineData("HS89", "HST1", "9500000")>
     Public Sub SalaryReports_PrintTheResults(code As String, emp As String, amount As String, Optional payTime As Byte = 1)
         Results()
         Exec("UPDATE HS_tblSalary SET SalaryAmt1 = 3500000, SalaryAmt2 = 500000 WHERE EmpRowID = 'HST2'")

@@ -352,7 +352,7 @@ Public Class HTTests
             {"HT62", "1 0 0 0 9 0 1 0"}, {"HT63", "HTT1 Nhân viên 1 Tổ chấm công 1 0 1 2"}, {"HT64", "HTT8    2"}, {"HT65", "HTTP Nghỉ phép 8"},
             {"HT66", "HTT2 Nhân viên 2 Tổ chấm công HTTP Nghỉ phép 1 0 1 8"}, {"HT67", "HTTP HTT8 Ca hành chính 9 1"}, {"HT68", "HTT8   30 0 Đi trễ"},
             {"HT72", "HTT8   7.5 0 0 30 0"}, {"HT73", "HTTS Dòng thử     20"}, {"HT71", "HTT1 Nhân viên 1 Tổ chấm công HTTS Dòng thử     30"},
-            {"HT76", "HTT1 Nhân viên 1 Tổ chấm công HTTS Dòng thử 30 HTTS2 2 60"}, {"HT77", "HTTS Dòng thử     40 2"}, {"HT78", "HTTS Dòng thử     1,500"},
+            {"HT76", "HTT1 Nhân viên 1 Tổ chấm công HTTS Dòng thử 30 HTTS2 2 60"}, {"HT77", "HTTS Dòng thử     40 2"}, {"HT78", "HTTS Dòng thử     1500"},
             {"HT79", "HTT1 Nhân viên 1 Tổ chấm công 1.2 0 False 1"}, {"HT81", "12 2 0 14"}}
         For Each code In shown.Keys
             If main Is Nothing Then main = Session.Open(code).MdiParent Else Welvotro.AP.AP_Menu.MenuMdi(New JS_MenuAllow With {.MenuID = code})

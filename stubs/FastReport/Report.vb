@@ -471,16 +471,16 @@ Namespace FastReport
         ''' source's first row outside a data band), [Date], [Page#], [Row#]; others stay as written.
         Friend Function Evaluate(t As TextObject, row As DataRow, Optional number As Integer = 0) As String
             Dim text = t.Text
-            Dim result = Regex.Replace(text, "\[([^\[\]]+)\]", Function(m) ValueText(m.Groups(1).Value.Trim(), row, number, m.Value))
+            Dim result = Regex.Replace(text, "\[([^\[\]]+)\]", Function(m) ValueText(m.Groups(1).Value.Trim(), row, number, m.Value, t))
             If result = "" AndAlso t.NullValue IsNot Nothing AndAlso text.StartsWith("[") Then Return Convert.ToString(t.NullValue)
             Return result
         End Function
 
-        Private Function ValueText(expr As String, row As DataRow, number As Integer, original As String) As String
+        Private Function ValueText(expr As String, row As DataRow, number As Integer, original As String, t As TextObject) As String
             Dim v As Object = Nothing
-            If _parameters.TryGetValue(expr, v) Then Return Format(v)
+            If _parameters.TryGetValue(expr, v) Then Return Format(v, t)
             Dim total As XElement = Nothing
-            If _totals.TryGetValue(expr, total) Then Return Format(TotalValue(total))
+            If _totals.TryGetValue(expr, total) Then Return Format(TotalValue(total), t)
             Select Case expr
                 Case "Date" : Return Today.ToShortDateString()
                 Case "Page#", "Page", "TotalPages#", "TotalPages" : Return "1"
@@ -492,7 +492,7 @@ Namespace FastReport
                 Dim column = expr.Substring(dot + 1)
                 If source IsNot Nothing AndAlso source.Table IsNot Nothing AndAlso source.Table.Columns.Contains(column) Then
                     Dim r = If(row IsNot Nothing AndAlso row.Table Is source.Table, row, If(source.Table.Rows.Count > 0, source.Table.Rows(0), Nothing))
-                    Return If(r Is Nothing, "", Format(r(column)))
+                    Return If(r Is Nothing, "", Format(r(column), t))
                 End If
                 If source IsNot Nothing Then Return ""
             End If
@@ -518,14 +518,22 @@ Namespace FastReport
             End Select
         End Function
 
+        ''' A number as its text object's Format="Number" gives it: grouped, with Format.DecimalDigits places (2 if not given).
+        Private Shared Function Format(v As Object, t As TextObject) As String
+            Select Case If(t?.Attr("Format") = "Number", Type.GetTypeCode(v?.GetType()), TypeCode.Empty)
+                Case TypeCode.SByte To TypeCode.Decimal : Return Convert.ToDecimal(v).ToString("N" & If(t.Attr("Format.DecimalDigits") = "", "2", t.Attr("Format.DecimalDigits")))
+            End Select
+            Return Format(v)
+        End Function
+
+        ''' A value where the template gives no format: as itself (a number with no separators and no trailing zeros).
         Friend Shared Function Format(v As Object) As String
             If v Is Nothing OrElse IsDBNull(v) Then Return ""
             If TypeOf v Is Date Then
                 Dim d = CDate(v)
                 Return If(d.TimeOfDay = TimeSpan.Zero, d.ToShortDateString(), d.ToString("g"))
             End If
-            If TypeOf v Is Decimal OrElse TypeOf v Is Double OrElse TypeOf v Is Single Then Return Convert.ToDecimal(v).ToString("#,##0.##")
-            If TypeOf v Is Integer OrElse TypeOf v Is Long OrElse TypeOf v Is Short Then Return Convert.ToInt64(v).ToString("#,##0")
+            If TypeOf v Is Decimal OrElse TypeOf v Is Double OrElse TypeOf v Is Single Then Return Convert.ToDecimal(v).ToString("0.############################")
             Return Convert.ToString(v)
         End Function
 
