@@ -105,7 +105,7 @@ Public Class QCTests
         Assert.Equal({"Q9I1 Q9E 5.0000"}, Rows("SELECT ItemID, ErrorID, iErrorCK FROM `z" & JS_OutputName & "_QC_tmpCheck`"))
         Dim preview = screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single()
         Assert.Equal("QC", preview.ParaFR.ReportID)
-        Assert.Equal("FRQC01", Session.Find(Of GridView)(preview, "dgvList").GetRowCellValue(0, "MRowID"))
+        Assert.Contains(Session.Printed(preview), Function(l) l.StartsWith(number & " Q9I1 Áo thử ") AndAlso l.Contains(" Q9E Đứt chỉ "))
         Dim list2 = Session.Find(Of GridView)(Session.Open("QC"), "dgvList")
         Assert.Equal(5D, CDec(list2.GetRowCellValue(RowOf(list2, "CheckID", number), "QtyUM1ER")))
     End Sub
@@ -134,8 +134,7 @@ Public Class QCTests
         Dim grid = Session.Find(Of GridView)(screen, "dgvView")
         Assert.Equal("Tên " & code, grid.GetRowCellValue(RowOf(grid, idField, key), nameField))
         Session.Press(screen, "btnPrint")
-        Dim preview = screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single()
-        Assert.Equal("FR" & code & "01", Session.Find(Of GridView)(preview, "dgvList").GetRowCellValue(0, "MRowID"))
+        Assert.Contains(Session.Printed(screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single()), Function(l) l.StartsWith(key & " Tên " & code))
     End Sub
 
     <Fact>
@@ -164,6 +163,8 @@ Public Class QCTests
         lines = Session.Find(Of GridView)(screen, "dgvDetail")
         Assert.Equal(1, lines.RowCount)
         Assert.Equal("Cấp 4", lines.GetRowCellValue(0, "Standard"))
+        Session.Press(screen, "btnPrint")
+        Assert.Contains(Session.Printed(screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single()), Function(l) l.StartsWith("Q9T2 Tiêu chuẩn vải Độ bền màu So màu Cấp 4 0.5 Mỗi lô "))
     End Sub
 
     Private Shared Function SheetText(file As String) As String
@@ -197,12 +198,11 @@ Public Class QCTests
         Session.Press(screen, "btnPivot")
         Assert.Contains(key, SheetText(pivot))
         Session.Press(screen, "btnPrint")
-        Dim preview = screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single()
-        Assert.Equal("FR" & code & "01", Session.Find(Of GridView)(preview, "dgvList").GetRowCellValue(0, "MRowID"))
+        Assert.Contains(Session.Printed(screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single()), Function(l) l.Contains(" " & key & " "))
     End Sub
 
-    <Fact>
-    Public Sub Check_RefusesSamplesBeyondTheLotAndFailuresBeyondTheirDefects()
+    ''' <summary>A new slip on its screen, its lines taken from sales order Q9-DH1 by the order's number.</summary>
+    Private Shared Function OnOrder() As JS_Form
         Parents()
         Dim screen = CType(Session.Open("QC"), JS_Form)
         Session.Press(screen, "btnAdd")
@@ -213,6 +213,29 @@ Public Class QCTests
         Session.Enter(screen, "txtMemo1", "Kiểm theo số đơn")
         Session.Enter(screen, "txtEntryID", "Q9-DH1")
         GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Session.Find(Of Control)(screen, "btnEntryID"), {EventArgs.Empty})
+        Return screen
+    End Function
+
+    ' Two slips saved one after the other: the second takes the number after the first's.
+    <Fact>
+    Public Sub Check_ASecondSlipTakesTheNextNumber()
+        Dim numbers As New List(Of String)
+        For i = 1 To 2
+            Dim screen = OnOrder()
+            Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
+            For r = 0 To lines.RowCount - 1
+                lines.SetRowCellValue(r, "QtyUM1CK", 10D)
+            Next
+            Session.Press(screen, "btnSave")
+            Assert.Equal(1, CInt(screen.iStatus))
+            numbers.Add(Session.Find(Of Control)(screen, "txtCheckID").Text)
+        Next
+        Assert.Equal(CInt(numbers(0).Split("-"c).Last()) + 1, CInt(numbers(1).Split("-"c).Last()))
+    End Sub
+
+    <Fact>
+    Public Sub Check_RefusesSamplesBeyondTheLotAndFailuresBeyondTheirDefects()
+        Dim screen = OnOrder()
         Assert.Equal("Q9O", Session.Find(Of Control)(screen, "cmbObjectID").Text)
         Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
         Assert.Equal(2, lines.RowCount)
