@@ -162,7 +162,8 @@ Public Class BMTests
         Session.Enter(screen, "cmbPeriodID2", JS_PeriodID)
         Session.Press(screen, "btnGrid")
         Dim rows = CType(Session.Find(Of DevExpress.XtraPivotGrid.PivotGridControl)(screen, "PivotGridControl1").DataSource, DataTable)
-        Assert.Equal("BMT1:0/30/-30 BMT2:-90/-70/-20", String.Join(" ", rows.Rows.Cast(Of DataRow).Select(Function(r) r("PRTypeID") & ":" & CDec(r("BudgetAmt")).ToString("0") & "/" & CDec(r("ActualAmt")).ToString("0") & "/" & CDec(r("RemainAmt")).ToString("0"))))
+        ' Other classes' receipts and payments of the period come under their own types: the test's types are read.
+        Assert.Equal("BMT1:0/30/-30 BMT2:-90/-70/-20", String.Join(" ", rows.Select("PRTypeID LIKE 'BMT%'", "PRTypeID").Select(Function(r) r("PRTypeID") & ":" & CDec(r("BudgetAmt")).ToString("0") & "/" & CDec(r("ActualAmt")).ToString("0") & "/" & CDec(r("RemainAmt")).ToString("0"))))
     End Sub
 
     ' BME: the accounts button fills a new cost plan's lines with the expense accounts; saved, reopened with the account's name, and
