@@ -193,8 +193,8 @@ Public Class BMTests
         Assert.Contains("Chi phí bằng tiền khác", String.Join(" ", Session.Printed(Application.OpenForms.OfType(Of Welvotro.FR.FR_frmMaster).Last())))
     End Sub
 
-    ' BM65: the plan's account against the entries' debits less credits on it (an account no plan names stays out); a project
-    ' typed with * keeps only the lines of the projects it fits.
+    ' BM65: the plan's account against the entries' debits less credits on it (an account no plan names stays out, and so does the
+    ' period's closing entry to 911); a project typed with * keeps only the lines of the projects it fits.
     <Fact>
     Public Sub CostActualNetsTheEntriesAndKeepsTheProjectsPicked()
         Exec("DELETE FROM BM_tblCostDetail") : Exec("DELETE FROM BM_tblCost")
@@ -202,9 +202,9 @@ Public Class BMTests
         Exec("INSERT INTO BM_tblCost (MRowID, BranchID, PeriodID) VALUES ('BMT1', 'CN01', '" & JS_PeriodID & "')")
         Exec("INSERT INTO BM_tblCostDetail (MRowID, AcctID, ProjID, BudgetAmt) VALUES ('BMT1', '6427', 'DA1', 500), ('BMT1', '6427', 'XB2', 300)")
         Dim p = "(SELECT p.Date1 FROM AD_tblPeriodList p WHERE p.PeriodID = '" & JS_PeriodID & "')"
-        Exec("INSERT INTO GA_tblEntry (MRowID, DocumentDate, BranchID) SELECT 'BMG1', " & p & ", 'CN01'")
+        Exec("INSERT INTO GA_tblEntry (MRowID, DocumentDate, BranchID) SELECT 'BMG1', " & p & ", 'CN01' UNION ALL SELECT 'BMG2', " & p & ", 'CN01'")
         Exec("INSERT INTO GA_tblEntryDetail (RowID, MRowID, AccountID, ProjID, Debit, Credit) VALUES ('BMG1', 'BMG1', '6427', 'DA1', 120, 0), " &
-             "('BMG2', 'BMG1', '6427', 'DA1', 0, 20), ('BMG3', 'BMG1', '1111', 'DA1', 0, 100)")
+             "('BMG2', 'BMG1', '6427', 'DA1', 0, 20), ('BMG3', 'BMG1', '1111', 'DA1', 0, 100), ('BMG4', 'BMG2', '6427', 'DA1', 0, 100), ('BMG5', 'BMG2', '911', 'DA1', 100, 0)")
         Dim screen = Session.Open("BM65")
         Session.Enter(screen, "cmbPeriodID1", JS_PeriodID)
         Session.Enter(screen, "cmbPeriodID2", JS_PeriodID)
