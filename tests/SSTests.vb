@@ -95,6 +95,38 @@ Public Class SSTests
         Assert.Equal(0, again.ListData.Rows.Count)
     End Sub
 
+    ' IM79's Print: the labels ticked in the list, staged under a session of their own, print on the label template that the
+    ' user's setup names (previewed), the ticked label and not the other.
+    <Fact>
+    Public Sub LabelsTickedInTheListPrint()
+        Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1, UMID1, UMID2, Factor1) VALUES ('" & Item & "', 'Cuộn thử', 'KG', 'M', 2)")
+        Dim ids As New List(Of String)
+        For Each kg In {30D, 40D}
+            Dim label As New SS_clsIdentityList With {.TransIV = "IST", .BranchID = JS_BranchID, .ItemID = Item, .KgNet = kg, .QtyUM1 = kg, .WorkDate = Today}
+            Assert.True(label.Add(""))
+            ids.Add(label.IdentityID)
+        Next
+        Dim setup As New SS_clsSetup With {.UserID = JS_LoginID}
+        setup.DataGet()
+        setup.LabelPrtID = CStr(Table("SELECT MRowID FROM FR_tblFastReport WHERE ReportID = 'SSB'").Rows(0)(0))
+        setup.iLabelPrt = 1
+        Assert.True(setup.DataSave())
+        Dim screen = Session.Open("IM79")
+        Try
+            Dim grid = Session.Find(Of JS_GridBand)(screen, "dgbList")
+            grid.CheckSelection.SelectRow(Enumerable.Range(0, grid.RowCount).First(Function(r) ids(0).Equals(grid.GetRowCellValue(r, "IdentityID"))), True)
+            Session.Press(screen, "btnPrint")
+            Dim preview = screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Last()
+            Dim printed = Session.Printed(preview).SelectMany(Function(l) l.Split(" "c)).ToList()
+            preview.Close()
+            Assert.Contains(ids(0), printed)
+            Assert.DoesNotContain(ids(1), printed)
+        Finally
+            screen.Close()
+            setup.LabelPrtID = "" : setup.DataSave()
+        End Try
+    End Sub
+
     ' The scale screen as the stock issue's F12 opens it (IE, SB_Form "BS"): the weight that the scale stand-in (stubs/Scale)
     ' sends through SerialPort1 is read, the item found by its code is weighed less its packing (packing heavier than the gross
     ' leaves nothing to save), the net is saved on the scale session, and the issue takes it as a line of the item weighed.

@@ -264,7 +264,8 @@ BEGIN
     UPDATE SS_tblIdentityList l SET l.ParentID = '', l.PackNo = 0 WHERE l.ParentID = ParentID;
 END //
 
--- The label, into z<OutputName>_SS_prtIdentityList (iReturn copies) for the printed label.
+-- The label, into z<OutputName>_SS_prtIdentityList (iReturn copies) for the printed label: IdentityID names one label, or the
+-- session under which a list's ticked labels are staged (CZ_tblSelectedList, IM79's Print).
 CREATE PROCEDURE SS_prtIdentityList(IN IdentityID VARCHAR(20), IN iReturn INT, IN OutputName VARCHAR(100))
 BEGIN
     SET @SS_tmp = CONCAT('`z', REPLACE(IFNULL(OutputName, ''), '`', ''), '_SS_prtIdentityList`');
@@ -272,9 +273,9 @@ BEGIN
     PREPARE SS_stmt FROM @SS_sql; EXECUTE SS_stmt; DEALLOCATE PREPARE SS_stmt;
     SET @SS_sql = CONCAT('CREATE TABLE ', @SS_tmp, ' AS SELECT n.iCopy, v.* FROM SS_vwIdentityList v ',
                          'JOIN (WITH RECURSIVE c(iCopy) AS (SELECT 1 UNION ALL SELECT c.iCopy + 1 FROM c WHERE c.iCopy < ?) SELECT c.iCopy FROM c) n ',
-                         'WHERE v.IdentityID = ?');
+                         'WHERE v.IdentityID = ? OR v.IdentityID IN (SELECT s.MRowID FROM CZ_tblSelectedList s WHERE s.SessionID = ?)');
     SET @SS_n = GREATEST(IFNULL(iReturn, 1), 1), @SS_id = IFNULL(IdentityID, '');
-    PREPARE SS_stmt FROM @SS_sql; EXECUTE SS_stmt USING @SS_n, @SS_id; DEALLOCATE PREPARE SS_stmt;
+    PREPARE SS_stmt FROM @SS_sql; EXECUTE SS_stmt USING @SS_n, @SS_id, @SS_id; DEALLOCATE PREPARE SS_stmt;
 END //
 
 DELIMITER ;
