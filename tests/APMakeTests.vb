@@ -240,4 +240,19 @@ Public Class APMakeTests
         Assert.Equal({Material & " 6", Material & " 6"}, left)
         Assert.Equal({"0"}, Rows("SELECT iClosed FROM MM_tblOrder WHERE MRowID = 'T9MO1'"))
     End Sub
+
+    ' The print menu's item cards (AP_frmItemCard, IBC.M) of an order: the ticked product line prints with the order's number.
+    <Fact>
+    Public Sub ItemCard_FromAnOrdersInfoMenu_PrintsTheProductWithTheOrdersNumber()
+        Clear()
+        Order(0D, 0D)
+        Dim screen = OpenDoc("MO", "T9MO1")
+        Dim info = Session.Find(Of JS_Button)(screen, "btnPrint").MenuStrip.Items("mnuInfo")
+        OnDialog(Of AP_frmItemCard)(Sub(f)
+                                        Session.Find(Of GridView)(f, "dgvItem").SelectRow(0)
+                                        Session.Enter(f, "cmbReportID", "FRIBCM01")
+                                        Session.Press(f, "btnPrint")
+                                    End Sub, Sub() info.PerformClick())
+        Assert.Contains("THẺ HÀNG T9M-MO1", String.Join(" ", Session.Printed(screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single())))
+    End Sub
 End Class

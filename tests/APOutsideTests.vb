@@ -235,4 +235,19 @@ Public Class APOutsideTests
         Assert.Equal(due, CDate(grid.GetRowCellValue(0, "DateTime2")))
         Assert.Equal({due.ToString("yyyy-MM-dd")}, Rows("SELECT DATE_FORMAT(f.DateTime2, '%Y-%m-%d') FROM MM_tblOrderF f JOIN MM_tblOrder o ON o.MRowID = f.MRowID WHERE o.ObjectID = '" & Vendor & "'"))
     End Sub
+
+    ' The print menu's item cards (AP_frmItemCard, IBC.O) of a saved outsourcing order: the ticked line prints as its product.
+    <Fact>
+    Public Sub ItemCard_FromASavedOrdersInfoMenu_PrintsTheOrderedProduct()
+        Clear()
+        Dim screen = NewOrder(40D)
+        Save(screen)
+        Dim info = Session.Find(Of JS_Button)(screen, "btnPrint").MenuStrip.Items("mnuInfo")
+        OnDialog(Of AP_frmItemCard)(Sub(f)
+                                        Session.Find(Of GridView)(f, "dgvItem").SelectRow(0)
+                                        Session.Enter(f, "cmbReportID", "FRIBCO01")
+                                        Session.Press(f, "btnPrint")
+                                    End Sub, Sub() info.PerformClick())
+        Assert.Contains(Item & " - Áo gia công thử", String.Join(" ", Session.Printed(screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single())))
+    End Sub
 End Class

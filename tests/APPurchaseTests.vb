@@ -265,4 +265,18 @@ Public Class APPurchaseTests
         Assert.Equal({order}, listed)
         Assert.Equal({"PO " & Vendor & " Mua thử"}, Rows("SELECT CONCAT(l.TransID, ' ', l.DebtObjID, ' ', l.InvRemark) FROM DM_tblDebtList l JOIN PM_tblOrder o ON o.MRowID = l.DebtID WHERE o.ObjectID = '" & Vendor & "'"))
     End Sub
+
+    ' The print menu's item cards (AP_frmItemCard, IBC.P) of a saved order: the ticked line prints as its item.
+    <Fact>
+    Public Sub ItemCard_FromASavedOrdersInfoMenu_PrintsTheOrderedItem()
+        Clear()
+        Dim screen = SavedOrder(5D, 20000D)
+        Dim info = Session.Find(Of JS_Button)(screen, "btnPrint").MenuStrip.Items("mnuInfo")
+        OnDialog(Of AP_frmItemCard)(Sub(f)
+                                        Session.Find(Of GridView)(f, "dgvItem").SelectRow(0)
+                                        Session.Enter(f, "cmbReportID", "FRIBCP01")
+                                        Session.Press(f, "btnPrint")
+                                    End Sub, Sub() info.PerformClick())
+        Assert.Contains(Item & " - Hàng mua thử", String.Join(" ", Session.Printed(screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Single())))
+    End Sub
 End Class

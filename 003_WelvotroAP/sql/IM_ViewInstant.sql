@@ -118,33 +118,54 @@ BEGIN
      ORDER BY l.ExpDate, l.LotNo, b.StoreID;
 END //
 
+-- The lines of document MRowID (or those picked under SessionID) of any kind that opens the item cards: stock lines (IM's
+-- documents, PI), stock requests (IS, IR), products received (MF, OF, OT), products ordered (MO, OO), purchase orders (PO), with
+-- their document's number, date and kind, in temporary table IM_ttItemCard.
+CREATE PROCEDURE IM_spItemCard_Lines(IN MRowID VARCHAR(20), IN SessionID VARCHAR(20))
+BEGIN
+    DROP TEMPORARY TABLE IF EXISTS IM_ttItemCard;
+    CREATE TEMPORARY TABLE IM_ttItemCard AS
+    SELECT h.DocumentID, h.DocumentDate, h.TransID, l.RowID, l.MRowID, l.ItemID, l.ColorID, l.SizeID, l.LotID, l.StoreID, l.QtyUM1,
+           l.QtyUM2, l.Remark1, l.iRow
+      FROM (SELECT i.RowID, i.MRowID, i.ItemID, i.ColorID, i.SizeID, i.LotID, i.StoreID, i.QtyUM1, i.QtyUM2, i.Remark1, i.iRow FROM IM_tblEntryItem i
+            UNION ALL SELECT r.RowID, r.MRowID, r.ItemID, r.ColorID, r.SizeID, r.LotID, r.StoreID, r.QtyUM1, r.QtyUM2, r.Remark1, r.iRow FROM IM_tblRequireItem r
+            UNION ALL SELECT f.RowID, f.MRowID, f.FItemID, f.FColorID, f.FSizeID, f.LotID, f.StoreID, f.QtyUM1, f.QtyUM2, f.Remark1, f.iRow FROM MM_tblProductF f
+            UNION ALL SELECT f.RowID, f.MRowID, f.FItemID, f.FColorID, f.FSizeID, f.LotID, f.StoreID, f.QtyUM1, f.QtyUM2, f.Remark1, f.iRow FROM MM_tblOrderF f
+            UNION ALL SELECT p.RowID, p.MRowID, p.ItemID, p.ColorID, p.SizeID, '', p.StoreID, p.QtyUM1, p.QtyUM2, p.Remark1, p.iRow FROM PM_tblOrderItem p) l
+      LEFT JOIN (SELECT e.MRowID, e.DocumentID, e.DocumentDate, e.TransID FROM GA_tblEntry e
+                 UNION ALL SELECT o.MRowID, o.OrderID, o.OrderDate, o.TransID FROM MM_tblOrder o
+                 UNION ALL SELECT o.MRowID, o.OrderID, o.OrderDate, o.TransID FROM PM_tblOrder o) h ON h.MRowID = l.MRowID
+     WHERE l.MRowID = MRowID OR l.RowID IN (SELECT s.MRowID FROM CZ_tblSelectedList s WHERE s.SessionID = SessionID);
+END //
+
 -- The lines of document MRowID for its item cards.
 CREATE PROCEDURE IM_spItemCard_Get(IN TransID VARCHAR(10), IN MRowID VARCHAR(20))
 BEGIN
+    CALL IM_spItemCard_Lines(MRowID, NULL);
     SELECT i.RowID, i.MRowID, i.ItemID, IFNULL(c.ItemName1, '') AS ItemName1, i.ColorID, i.SizeID, i.LotID, IFNULL(l.LotNo, '') AS LotNo,
            i.StoreID, IFNULL(c.UMID1, '') AS UMID1, i.QtyUM1, IFNULL(c.UMID2, '') AS UMID2, i.QtyUM2, i.Remark1, i.iRow
-      FROM IM_tblEntryItem i LEFT JOIN CL_tblItemList c ON c.ItemID = i.ItemID LEFT JOIN CL_tblItemLot l ON l.LotID = i.LotID
-     WHERE i.MRowID = MRowID
+      FROM IM_ttItemCard i LEFT JOIN CL_tblItemList c ON c.ItemID = i.ItemID LEFT JOIN CL_tblItemLot l ON l.LotID = i.LotID
      ORDER BY i.iRow;
+    DROP TEMPORARY TABLE IM_ttItemCard;
 END //
 
 -- The item cards of the lines picked under SessionID (CZ_tblSelectedList, MRowID = the line), iPrint cards a line, into
--- z<OutputName>_IM_tmpItemCard for the card template.
+-- z<OutputName>_IM_tmpItemCard for the card templates (IBC. and the first letter of the document's kind: I, P, O, M).
 CREATE PROCEDURE IM_prtItemCard(IN SessionID VARCHAR(20), IN TransID VARCHAR(10), IN iPrint INT, IN OutputName VARCHAR(100))
 BEGIN
     SET @IM_tbl = CONCAT('`z', REPLACE(IFNULL(OutputName, ''), '`', '``'), '_IM_tmpItemCard`');
     SET @IM_sql = CONCAT('DROP TABLE IF EXISTS ', @IM_tbl);
     PREPARE IM_stmt FROM @IM_sql; EXECUTE IM_stmt; DEALLOCATE PREPARE IM_stmt;
     SET @IM_n = GREATEST(IFNULL(iPrint, 1), 1);
-    SET @IM_SessionID = SessionID;
+    CALL IM_spItemCard_Lines(NULL, SessionID);
     SET @IM_sql = CONCAT('CREATE TABLE ', @IM_tbl, ' AS WITH RECURSIVE n (k) AS (SELECT 1 UNION ALL SELECT k + 1 FROM n WHERE k < ?) ',
-        'SELECT n.k AS iCopy, e.DocumentID, e.DocumentDate, e.TransID, i.RowID, i.ItemID, IFNULL(c.ItemName1, '''') AS ItemName1, ',
+        'SELECT n.k AS iCopy, i.DocumentID, i.DocumentDate, i.TransID, i.RowID, i.ItemID, IFNULL(c.ItemName1, '''') AS ItemName1, ',
         'i.ColorID, i.SizeID, i.LotID, IFNULL(l.LotNo, '''') AS LotNo, i.StoreID, IFNULL(c.UMID1, '''') AS UMID1, i.QtyUM1, ',
         'IFNULL(c.UMID2, '''') AS UMID2, i.QtyUM2, i.Remark1, i.iRow ',
-        'FROM CZ_tblSelectedList s JOIN IM_tblEntryItem i ON i.RowID = s.MRowID JOIN GA_tblEntry e ON e.MRowID = i.MRowID ',
-        'LEFT JOIN CL_tblItemList c ON c.ItemID = i.ItemID LEFT JOIN CL_tblItemLot l ON l.LotID = i.LotID CROSS JOIN n ',
-        'WHERE s.SessionID = ? ORDER BY i.iRow, n.k');
-    PREPARE IM_stmt FROM @IM_sql; EXECUTE IM_stmt USING @IM_n, @IM_SessionID; DEALLOCATE PREPARE IM_stmt;
+        'FROM IM_ttItemCard i LEFT JOIN CL_tblItemList c ON c.ItemID = i.ItemID LEFT JOIN CL_tblItemLot l ON l.LotID = i.LotID CROSS JOIN n ',
+        'ORDER BY i.iRow, n.k');
+    PREPARE IM_stmt FROM @IM_sql; EXECUTE IM_stmt USING @IM_n; DEALLOCATE PREPARE IM_stmt;
+    DROP TEMPORARY TABLE IM_ttItemCard;
 END //
 
 -- A scanned code: an identity label (SS_tblIdentityList) with its store, place and quantities, else an item barcode (CL_tblItemBar,

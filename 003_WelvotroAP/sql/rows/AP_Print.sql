@@ -12,3 +12,46 @@ INSERT INTO FR_tblFastReport (MRowID, ReportID, ReportName1, ReportName2, Report
 </Report>', 1);
 INSERT INTO FR_tblFastReportSQL (MRowID, DataID, SQLQuery, IsPivot) VALUES
 ('FRTEMP101', 'DT1', 'SELECT * FROM [z@OutputName_AP_tmpTemplate] ORDER BY EntryDate, TemplateID', 1);
+-- The item cards (AP_frmItemCard, ReportID IBC. and the first letter of the document's kind) of purchase (PO, PI), outsourcing
+-- (OO, OF, OT) and production (MO, MF) documents, as IM's (IBC.I), from the table that IM_prtItemCard fills.
+INSERT INTO FR_tblFastReport (MRowID, ReportID, ReportName1, ReportName2, ReportTitle1, ReportTitle2, FolderName, FileName, FileSource, iRow) VALUES
+('FRIBCP01', 'IBC.P', N'Thẻ hàng', 'Item cards', N'THẺ HÀNG', 'ITEM CARD', 'IM', 'IM_rptItemCard.frx', N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="IM_rptItemCard">
+  <Dictionary><TableDataSource Name="DT1" ReferenceName="Data.DT1" Enabled="true"/></Dictionary>
+  <ReportPage Name="Page1">
+    <DataBand Name="Data1" Width="718.2" Height="75.6" DataSource="DT1">
+      <TextObject Name="txtTitle" Width="718.2" Height="18.9" Text="THẺ HÀNG [DT1.DocumentID]" Font="Tahoma, 10pt, style=Bold"/>
+      <TextObject Name="txtItem" Top="18.9" Width="718.2" Height="18.9" Text="[DT1.ItemID] - [DT1.ItemName1]"/>
+      <TextObject Name="txtLot" Top="37.8" Width="359.1" Height="18.9" Text="Lô: [DT1.LotNo]"/>
+      <TextObject Name="txtQty" Left="359.1" Top="37.8" Width="359.1" Height="18.9" Text="[DT1.QtyUM1] [DT1.UMID1]"/>
+    </DataBand>
+  </ReportPage>
+</Report>', 1),
+('FRIBCO01', 'IBC.O', N'Thẻ hàng', 'Item cards', N'THẺ HÀNG', 'ITEM CARD', 'IM', 'IM_rptItemCard.frx', N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="IM_rptItemCard">
+  <Dictionary><TableDataSource Name="DT1" ReferenceName="Data.DT1" Enabled="true"/></Dictionary>
+  <ReportPage Name="Page1">
+    <DataBand Name="Data1" Width="718.2" Height="75.6" DataSource="DT1">
+      <TextObject Name="txtTitle" Width="718.2" Height="18.9" Text="THẺ HÀNG [DT1.DocumentID]" Font="Tahoma, 10pt, style=Bold"/>
+      <TextObject Name="txtItem" Top="18.9" Width="718.2" Height="18.9" Text="[DT1.ItemID] - [DT1.ItemName1]"/>
+      <TextObject Name="txtLot" Top="37.8" Width="359.1" Height="18.9" Text="Lô: [DT1.LotNo]"/>
+      <TextObject Name="txtQty" Left="359.1" Top="37.8" Width="359.1" Height="18.9" Text="[DT1.QtyUM1] [DT1.UMID1]"/>
+    </DataBand>
+  </ReportPage>
+</Report>', 1),
+('FRIBCM01', 'IBC.M', N'Thẻ hàng', 'Item cards', N'THẺ HÀNG', 'ITEM CARD', 'IM', 'IM_rptItemCard.frx', N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="IM_rptItemCard">
+  <Dictionary><TableDataSource Name="DT1" ReferenceName="Data.DT1" Enabled="true"/></Dictionary>
+  <ReportPage Name="Page1">
+    <DataBand Name="Data1" Width="718.2" Height="75.6" DataSource="DT1">
+      <TextObject Name="txtTitle" Width="718.2" Height="18.9" Text="THẺ HÀNG [DT1.DocumentID]" Font="Tahoma, 10pt, style=Bold"/>
+      <TextObject Name="txtItem" Top="18.9" Width="718.2" Height="18.9" Text="[DT1.ItemID] - [DT1.ItemName1]"/>
+      <TextObject Name="txtLot" Top="37.8" Width="359.1" Height="18.9" Text="Lô: [DT1.LotNo]"/>
+      <TextObject Name="txtQty" Left="359.1" Top="37.8" Width="359.1" Height="18.9" Text="[DT1.QtyUM1] [DT1.UMID1]"/>
+    </DataBand>
+  </ReportPage>
+</Report>', 1);
+INSERT INTO FR_tblFastReportSQL (MRowID, DataID, SQLQuery, IsPivot) VALUES
+('FRIBCP01', 'DT1', 'SELECT * FROM [z@OutputName_IM_tmpItemCard] ORDER BY iRow, iCopy', 0),
+('FRIBCO01', 'DT1', 'SELECT * FROM [z@OutputName_IM_tmpItemCard] ORDER BY iRow, iCopy', 0),
+('FRIBCM01', 'DT1', 'SELECT * FROM [z@OutputName_IM_tmpItemCard] ORDER BY iRow, iCopy', 0);
