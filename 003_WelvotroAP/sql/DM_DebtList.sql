@@ -1,5 +1,6 @@
 -- Debt documents (AP_frmDebtAdd, DM_clsDebtList) and their balances (AP_clsDebtBal): a balance is the sum of the journal lines
 -- (GA_tblEntryDetail) that carry the document's DebtID, debit positive, as DM_spDebtBal_Calc1/Calc2 store it in DM_tblDebtBal.
+-- MRowID (the DebtID), Memo1 (the remark) and iApp are what the entry map's readers (AP_tblEntryMap 'DM') read of a document table.
 
 CREATE TABLE DM_tblDebtList (
     DebtID      VARCHAR(20)      NOT NULL PRIMARY KEY,
@@ -26,6 +27,9 @@ CREATE TABLE DM_tblDebtList (
     InvRemark   VARCHAR(250)     NOT NULL DEFAULT '',
     iData       TINYINT UNSIGNED NOT NULL DEFAULT 1,
     iClosed     TINYINT UNSIGNED NOT NULL DEFAULT 0,
+    iApp        TINYINT UNSIGNED NOT NULL DEFAULT 3,
+    MRowID      VARCHAR(20)      AS (DebtID) VIRTUAL,
+    Memo1       VARCHAR(250)     AS (InvRemark) VIRTUAL,
     CreatorID   VARCHAR(20)      NOT NULL DEFAULT '',
     CreatedDate DATETIME         NOT NULL DEFAULT CURRENT_TIMESTAMP,
     KEY (RefID),
