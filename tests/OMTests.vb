@@ -274,13 +274,14 @@ Public Class OMTests
     End Sub
 
     ' Each document's print as its screen offers it, on the list's document and the choice of its print dialog (OM's own has none):
-    ' the preview shows the document's number above its line with the item and the value of the template's column.
+    ' the preview shows the document's number above its line with the item and the value of the template's column (OO2: 100 ordered,
+    ' 40 received and 10 returned leave 70 to make).
     <Theory>
     <InlineData("OR", "RequireID", "T8OR-9", "OR1", "T8OF", "30")>
     <InlineData("OR", "RequireID", "T8OR-9", "OR2", "T8OF", "30")>
     <InlineData("OR", "RequireID", "T8OR-9", "OR3", "T8OF", "30")>
     <InlineData("OO", "OrderID", "T8OO-1", "OO1", "T8OF", "90")>
-    <InlineData("OO", "OrderID", "T8OO-1", "OO2", "T8OF", "60")>
+    <InlineData("OO", "OrderID", "T8OO-1", "OO2", "T8OF", "70")>
     <InlineData("OO", "OrderID", "T8OO-1", "OO3", "T8OF", "100")>
     <InlineData("OE", "DocumentID", "T8OE-9", "OE", "T8OM", "150")>
     <InlineData("OI", "DocumentID", "T8OI-9", "OI", "T8OM", "10")>
@@ -295,7 +296,7 @@ Public Class OMTests
         Held()
         Exec("DELETE FROM IM_tblMove WHERE MRowID LIKE 'T8O_9'")
         Exec("INSERT INTO IM_tblMove (MRowID) VALUES ('T8OE9'), ('T8OI9')")
-        If code = "OT" Then
+        If code = "OT" OrElse choice = "OO2" Then ' OO2: what is left to make of the order counts the return back
             Exec("INSERT INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, ObjectID, BranchID, TransID, iData, iApp) VALUES ('T8OT8', 'T8OT-8', CURDATE(), '" & Vendor & "', '" & JS_BranchID & "', 'OT', 1, 3)")
             Exec("REPLACE INTO MM_tblProduct (MRowID, IsNoneVat) VALUES ('T8OT8', 1)")
             Exec("INSERT INTO MM_tblProductF (RowID, MRowID, MOMRowID, FItemID, UMID, QtyUM, QtyUM1, CostOM, AmtBefVat) VALUES ('T8OT8F', 'T8OT8', 'T8OO1', '" & Item & "', 'CAI', 10, 10, 90, 900)")

@@ -30,8 +30,8 @@ BEGIN
       FROM MM_tblOrder r JOIN CZ_tblSelectedList s ON s.SessionID = SessionID AND s.MRowID = r.MRowID
       JOIN MM_tblOrderF d ON d.MRowID = r.MRowID
       LEFT JOIN CL_tblObjectList o ON o.ObjectID = r.ObjectID LEFT JOIN CL_tblItemList i ON i.ItemID = d.FItemID
-      LEFT JOIN (SELECT f.MOMRowID, f.FItemID, f.FColorID, f.FSizeID, SUM(f.QtyUM1) AS QtyDone FROM MM_tblProductF f
-                   JOIN CZ_tblSelectedList s2 ON s2.SessionID = SessionID AND s2.MRowID = f.MOMRowID
+      LEFT JOIN (SELECT f.MOMRowID, f.FItemID, f.FColorID, f.FSizeID, SUM(IF(g.TransID = 'OT', -f.QtyUM1, f.QtyUM1)) AS QtyDone FROM MM_tblProductF f
+                   JOIN CZ_tblSelectedList s2 ON s2.SessionID = SessionID AND s2.MRowID = f.MOMRowID LEFT JOIN GA_tblEntry g ON g.MRowID = f.MRowID
                   GROUP BY f.MOMRowID, f.FItemID, f.FColorID, f.FSizeID) p
              ON p.MOMRowID = d.MRowID AND p.FItemID = d.FItemID AND p.FColorID = d.FColorID AND p.FSizeID = d.FSizeID
      WHERE d.FItemID <> ''
