@@ -192,7 +192,7 @@ CALL YP_spRowsPrint('YPVR1', N'Lệnh giao hàng', 'SELECT * FROM [z@OutputName_
 CALL YP_spRowsPrint('YPVR2', N'Lệnh xuất hàng', 'SELECT * FROM [z@OutputName_YP_tmpDeliveryRequire] ORDER BY DevDate, DevTruckID, EntryID, RowID', @Dev);
 
 -- The truck scale ticket (YPVW1-5; the weigh-in and weigh-out tickets also under the MRowID their windows print straight from).
-SET @Scale = 'DevCode:Số phiếu,DevDate:Ngày,DevTruckID:Số xe,Driver:Tài xế,ObjectName1:Khách hàng,Weight1:KL cân vào:R,Weight2:KL cân ra:R,Weight:KL hàng:R,Remark:Ghi chú';
+SET @Scale = 'DevCode:Loại phiếu,DevDate:Ngày,DevTruckID:Số xe,Driver:Tài xế,ObjectName1:Khách hàng,Weight1:KL cân vào:R,Weight2:KL cân ra:R,Weight:KL hàng:R,Remark:Ghi chú';
 CALL YP_spRowsPrint('YPVW1', N'Lệnh ra cổng', 'SELECT * FROM [z@OutputName_SS_prtWeighing] ORDER BY iPaper', @Scale);
 CALL YP_spRowsPrint('YPVW2', N'Phiếu vận chuyển', 'SELECT * FROM [z@OutputName_SS_prtWeighing] ORDER BY iPaper', @Scale);
 CALL YP_spRowsPrint('YPVW3', N'Báo cáo xuất hàng', 'SELECT * FROM [z@OutputName_SS_prtWeighing] ORDER BY iPaper', @Scale);
