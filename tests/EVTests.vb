@@ -152,6 +152,12 @@ Public Class EVTests
         Assert.Equal({"Vải thử|Mét|3|45000|135000|13500", "Chỉ thử|Cuộn|5|12000|60000|6000"}, products)
         Dim inv = sent.Descendants("Invoice").Single()
         Assert.Equal({"195000", "19500", "214500"}, {"AmtBefVat", "VatAmt", "Amount"}.Select(Function(c) CDec(CStr(inv.Element(c))).ToString("0")))
+        ' Its stock lines priced (as the costing run does) and the note posted again, EV39 still lists it at its items' amounts.
+        Exec("UPDATE IM_tblEntryItem SET CostAmt = 70000 WHERE MRowID = '" & note & "'")
+        Exec("CALL GA_spEntry_Post('', '', '', '" & note & "', CURDATE(), CURDATE())")
+        Dim list = ReportGrid("EV39")
+        Dim issued = Enumerable.Range(0, list.RowCount).Single(Function(i) CStr(list.GetRowCellValue(i, "InvSeri")) = Seri)
+        Assert.Equal({"195000", "19500", "214500"}, {"AmtBefVat", "VatAmt", "Amount"}.Select(Function(c) CDec(list.GetRowCellValue(issued, c)).ToString("0")))
     End Sub
 
     <Fact>

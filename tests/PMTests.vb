@@ -535,8 +535,8 @@ Public Class PMTests
         Assert.Equal({"2 0", "2 5", "2 8"}, {stock(1), stock(2), stock(3)})
     End Sub
 
-    ' A receipt paid in cash from its tools (PI's CP): refused while the cash account holds less than the receipt's total, then saved
-    ' with its payer, printed by its number, and listed on the cash payments' screen (CP).
+    ' A receipt (posted as its save posts it) paid in cash from its tools (PI's CP): refused while the cash account holds less than the
+    ' receipt's total, then saved with its payer, printed by its number, listed on the cash payments' screen (CP), and settling the debt.
     <Fact>
     Public Sub CashPayment_FromTheReceiptWaitsForTheCashThenSavesAndPrints()
         Clear()
@@ -546,6 +546,7 @@ Public Class PMTests
         Exec("DELETE FROM GA_tblEntry WHERE DocumentID = 'T9MCP1'")
         JS_dtAcct = Nothing
         Dim receipt = SavedDoc("PI", 2D, 25000D)
+        Exec("CALL GA_spEntry_Post('', '', '', '" & receipt & "', CURDATE(), CURDATE())")
         Dim screen = Session.Open("PI")
         Pick(screen, "MRowID", receipt)
         Dim saved = Function() Rows("SELECT CONCAT(e.DocumentID, ' ', c.Payer, ' ', ROUND(c.BaseAmt)) FROM CB_tblVoucher c JOIN GA_tblEntry e ON e.MRowID = c.MRowID WHERE c.CashAcctID = '111T9M'")
@@ -566,6 +567,9 @@ Public Class PMTests
         Dim list = Session.Find(Of GridView)(Session.Open("CP"), "dgvList")
         Dim row = Enumerable.Range(0, list.RowCount).Single(Function(n) CStr(list.GetRowCellValue(n, "DocumentID")) = voucher.Split(" "c)(0))
         Assert.Equal("Nhà cung cấp thử", list.GetRowCellValue(row, "Payer"))
+        ' The payment settles the receipt's debt (posted on its own document) in DM.
+        Exec("CALL DM_spDebtBal_Calc1('" & receipt & "')")
+        Assert.Equal({"0"}, Rows("SELECT CAST(BaseBal AS SIGNED) FROM DM_tblDebtBal WHERE DebtID = '" & receipt & "'"))
     End Sub
 
     ' A bank payment's list of beneficiaries (BP's print, UList) shows whom it pays, into the bank account the vendor uses.

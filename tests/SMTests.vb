@@ -321,6 +321,37 @@ Public Class SMTests
         Assert.Equal(note & " " & Item & " 2", Session.Find(Of Control)(screen, "txtSIID").Text & " " & Cell(screen, "dgvItem", "ItemID") & " " & Cell(screen, "dgvItem", "QtyUM"))
     End Sub
 
+    ' A note saved on its screen posts its lines on its own debt document; deleted from the screen, it leaves neither behind.
+    <Fact>
+    Public Sub Delivery_DeletedLeavesNoLineNorDebtDocument()
+        Clear()
+        Dim reopened = EnterNote("SI")
+        Dim note = Session.Find(Of Control)(reopened, "txtMRowID").Text
+        Dim left = Function() Rows("SELECT AccountID FROM GA_tblEntryDetail WHERE MRowID = '" & note & "' OR DebtID = '" & note & "' UNION ALL SELECT RefID FROM DM_tblDebtList WHERE DebtID = '" & note & "'")
+        Assert.NotEmpty(left())
+        Using Session.Answer(DialogResult.Yes)
+            Session.Press(reopened, "btnDel")
+        End Using
+        Assert.Empty(left())
+    End Sub
+
+    ' The note's immediate receipt (CR in its tools) takes its total into a cash account against its debt document: DM shows it settled.
+    <Fact>
+    Public Sub Delivery_ImmediateReceiptSettlesTheNotesDebt()
+        Clear()
+        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount, OrglID) VALUES ('1110T7', 'Tiền mặt thử', 1, 'VND')")
+        Dim reopened = EnterNote("SI")
+        Dim note = Session.Find(Of Control)(reopened, "txtMRowID").Text
+        Tools(reopened)
+        Using OnDialog(Of Welvotro.SM.SM_frmDeliveryCR)(Sub(f) Session.Press(f, "btnOK"))
+            Session.Press(reopened, "btnCR")
+        End Using
+        Assert.Equal({"111 200", "131T7 -200"}, Rows("SELECT CONCAT(IF(d.AccountID LIKE '111%', '111', d.AccountID), ' ', CAST(d.Debit - d.Credit AS SIGNED)) FROM GA_tblEntryDetail d " &
+                                                     "JOIN GA_tblEntry e ON e.MRowID = d.MRowID WHERE e.SysID = '" & note & "' ORDER BY d.iRow"))
+        Exec("CALL DM_spDebtBal_Calc1('" & note & "')")
+        Assert.Equal({"0"}, Rows("SELECT CAST(BaseBal AS SIGNED) FROM DM_tblDebtBal WHERE DebtID = '" & note & "'"))
+    End Sub
+
     ' Opens the screen's tools flyout from the lines' header, as the user does.
     Private Shared Sub Tools(screen As Form)
         Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabDetail")

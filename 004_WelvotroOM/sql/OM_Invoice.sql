@@ -108,7 +108,7 @@ BEGIN
     DELETE i FROM OM_tblInvoiceItem i WHERE i.MRowID = MRowID;
     DELETE v FROM OM_tblInvoice v WHERE v.MRowID = MRowID;
     DELETE d FROM GA_tblEntryDev d WHERE d.MRowID = MRowID;
-    DELETE e FROM GA_tblEntry e WHERE e.MRowID = MRowID AND e.TransID = 'OV';
+    IF EXISTS (SELECT 1 FROM GA_tblEntry e WHERE e.MRowID = MRowID AND e.TransID = 'OV') THEN CALL GA_spEntry_Del(MRowID); END IF;
 END //
 
 -- The lines of an invoice, or (IsTemp) the lines staged under the session given as MRowID.

@@ -120,7 +120,7 @@ BEGIN
     DELETE i FROM PM_tblInvoiceItem i WHERE i.MRowID = MRowID;
     DELETE v FROM PM_tblInvoice v WHERE v.MRowID = MRowID;
     DELETE d FROM GA_tblEntryDev d WHERE d.MRowID = MRowID;
-    DELETE e FROM GA_tblEntry e WHERE e.MRowID = MRowID AND e.TransID = 'PV';
+    IF EXISTS (SELECT 1 FROM GA_tblEntry e WHERE e.MRowID = MRowID AND e.TransID = 'PV') THEN CALL GA_spEntry_Del(MRowID); END IF;
 END //
 
 -- The header of the receipt numbered PIID, for the invoice that takes its lines.

@@ -118,9 +118,9 @@ END //
 DELIMITER ;
 
 -- The receipt's cash payment (PM_frmReceiveCP): a cash voucher of TransCB (CP) dated CPDate, numbered CPID (or, with IsAutoID and none
--- given, the next on FixedID), that pays BaseAmt of receipt PIMRowID's debt: the debt account of its vendor on the debit side and
--- CashAcctID on the credit side; its cash fields (payer, amount) in CB_tblVoucher, as CB_spVoucher_Save keeps them. Returns MRowID,
--- DocumentID, IsReturn.
+-- given, the next on FixedID), that pays BaseAmt of receipt PIMRowID's debt: the debt account of its vendor on the debit side, on the
+-- receipt's own debt document (DebtID its MRowID, as GA_spEntry_Post posts it), and CashAcctID on the credit side; its cash fields
+-- (payer, amount) in CB_tblVoucher, as CB_spVoucher_Save keeps them. Returns MRowID, DocumentID, IsReturn.
 DELIMITER //
 
 CREATE PROCEDURE PM_spReceive_CP(IN TransCB VARCHAR(10), IN PIMRowID VARCHAR(20), IN CashAcctID VARCHAR(50), IN CPID VARCHAR(50), IN CPDate DATE,
@@ -138,7 +138,8 @@ BEGIN
            e.iData, 'VND', 1, IFNULL(PRTypeID, ''), 3, 'PI', IFNULL(CreatorID, '')
       FROM GA_tblEntry e JOIN PM_tblReceive r ON r.MRowID = e.MRowID WHERE e.MRowID = PIMRowID;
     INSERT INTO GA_tblEntryDetail (RowID, MRowID, SessionID, AccountID, Debit, Credit, OrglAmt, DebtObjID, DebtID, OrglID, OrglRate, Remark1, iRow)
-    SELECT PM_fnNewID(), vID, '', r.DebtAcctID, IFNULL(BaseAmt, 0), 0, IFNULL(BaseAmt, 0), r.DebtObjID, e.DocumentID, 'VND', 1, IFNULL(Memo1, ''), 1
+    SELECT PM_fnNewID(), vID, '', r.DebtAcctID, IFNULL(BaseAmt, 0), 0, IFNULL(BaseAmt, 0), IF(r.DebtObjID <> '', r.DebtObjID, e.ObjectID), e.MRowID,
+           'VND', 1, IFNULL(Memo1, ''), 1
       FROM GA_tblEntry e JOIN PM_tblReceive r ON r.MRowID = e.MRowID WHERE e.MRowID = PIMRowID
     UNION ALL
     SELECT PM_fnNewID(), vID, '', IFNULL(CashAcctID, ''), 0, IFNULL(BaseAmt, 0), IFNULL(BaseAmt, 0), '', '', 'VND', 1, IFNULL(Memo1, ''), 2

@@ -175,8 +175,7 @@ BEGIN
     DELETE s FROM IM_tblEntryItem s WHERE s.MRowID = MRowID;
     DELETE i FROM PM_tblReceiveItem i WHERE i.MRowID = MRowID;
     DELETE r FROM PM_tblReceive r WHERE r.MRowID = MRowID;
-    DELETE v FROM GA_tblEntryDev v WHERE v.MRowID = MRowID;
-    DELETE e FROM GA_tblEntry e WHERE e.MRowID = MRowID;
+    CALL GA_spEntry_Del(MRowID);
 END //
 
 -- One line of the grid, staged under SessionID (RowState Deleted: the line is dropped on save; a new line gets its RowID here).

@@ -185,8 +185,7 @@ BEGIN
     DELETE d FROM SM_tblDeliveryItem d WHERE d.MRowID = MRowID;
     DELETE c FROM SM_tblDeliveryCom c WHERE c.MRowID = MRowID;
     DELETE s FROM SM_tblDelivery s WHERE s.MRowID = MRowID;
-    DELETE v FROM GA_tblEntryDev v WHERE v.MRowID = MRowID;
-    DELETE e FROM GA_tblEntry e WHERE e.MRowID = MRowID;
+    CALL GA_spEntry_Del(MRowID);
 END //
 
 -- The staged lines taken from an order (SOMRowID) of another customer or currency than the note's (grid SOIHR).

@@ -81,8 +81,7 @@ CREATE PROCEDURE SM_spInvoice_Del(IN MRowID VARCHAR(20))
 BEGIN
     DELETE i FROM SM_tblInvoiceItem i WHERE i.MRowID = MRowID;
     DELETE s FROM SM_tblDelivery s WHERE s.MRowID = MRowID;
-    DELETE v FROM GA_tblEntryDev v WHERE v.MRowID = MRowID;
-    DELETE e FROM GA_tblEntry e WHERE e.MRowID = MRowID;
+    CALL GA_spEntry_Del(MRowID);
 END //
 
 -- The invoice's lines (IsTemp: those staged under the session given as MRowID) with their delivery note, item and quantity.

@@ -293,7 +293,8 @@ BEGIN
     CALL EV_spReport_Output(OutputName, 'InvoiceDel', IsReturn);
 END //
 
--- EV_tmpOut: one row an invoice, issued (IsDel 0) or cancelled (IsDel 1) between Date1 and Date2.
+-- EV_tmpOut: one row an invoice, issued (IsDel 0) or cancelled (IsDel 1) between Date1 and Date2, with the amounts the invoice
+-- carries (EV_spInvoice_Data): a voucher with item lines its items' (their journal lines hold the cost too), another its credit lines.
 CREATE PROCEDURE EV_spReport_Rows(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN IsBranch BOOLEAN, IN IsDel BOOLEAN)
 BEGIN
     DROP TEMPORARY TABLE IF EXISTS EV_tmpOut;
@@ -302,13 +303,18 @@ BEGIN
            CASE i.InvStatus WHEN 1 THEN 'Đã phát hành' ELSE 'Đã xóa bỏ' END AS StatusName,
            e.DocumentID, e.DocumentDate, e.TransID, e.ObjectID, IFNULL(o.ObjectName1, '') AS ObjectName, IFNULL(o.TaxCode, '') AS TaxCode,
            e.Memo1,
-           (SELECT IFNULL(SUM(d.Credit), 0) FROM GA_tblEntryDetail d WHERE d.MRowID = e.MRowID AND d.SessionID = '' AND d.VatID = '') AS AmtBefVat,
-           (SELECT IFNULL(SUM(d.Credit), 0) FROM GA_tblEntryDetail d WHERE d.MRowID = e.MRowID AND d.SessionID = '' AND d.VatID <> '') AS VatAmt,
-           (SELECT IFNULL(SUM(d.Credit), 0) FROM GA_tblEntryDetail d WHERE d.MRowID = e.MRowID AND d.SessionID = '') AS Amount,
+           IFNULL(t.Amt, (SELECT IFNULL(SUM(d.Credit), 0) FROM GA_tblEntryDetail d WHERE d.MRowID = e.MRowID AND d.SessionID = '' AND d.VatID = '')) AS AmtBefVat,
+           IFNULL(t.Vat, (SELECT IFNULL(SUM(d.Credit), 0) FROM GA_tblEntryDetail d WHERE d.MRowID = e.MRowID AND d.SessionID = '' AND d.VatID <> '')) AS VatAmt,
+           IFNULL(t.Amt + t.Vat, (SELECT IFNULL(SUM(d.Credit), 0) FROM GA_tblEntryDetail d WHERE d.MRowID = e.MRowID AND d.SessionID = '')) AS Amount,
            i.DesNoted, i.DesDate, i.VanGuiID, i.GAMRowID, i.EVMRowID
       FROM EV_tblInvoice i
       LEFT JOIN GA_tblEntry e ON e.MRowID = i.GAMRowID
       LEFT JOIN CL_tblObjectList o ON o.ObjectID = e.ObjectID
+      LEFT JOIN (SELECT u.MRowID, SUM(u.Amt) AS Amt, SUM(u.Vat) AS Vat
+                   FROM (SELECT n.MRowID, n.OrglAmt - n.OrglAmtDis AS Amt, n.OrglAmtVat AS Vat FROM SM_tblDeliveryItem n WHERE n.ItemID <> ''
+                         UNION ALL
+                         SELECT s.MRowID, s.OrglAmt - s.OrglAmtDis, s.OrglAmtVat FROM SM_tblInvoiceItem s WHERE s.SessionID = '') u
+                  GROUP BY u.MRowID) t ON t.MRowID = i.GAMRowID
      WHERE IF(IsDel, i.InvStatus >= 2 AND i.DesDate BETWEEN Date1 AND Date2, i.InvStatus >= 1 AND i.InvDate BETWEEN Date1 AND Date2)
        AND EV_fnBranchPicked(SessionID, i.BranchID)
      ORDER BY IF(IsBranch, i.BranchID, ''), i.InvForm, i.InvSeri, i.InvNo;

@@ -189,8 +189,7 @@ CREATE PROCEDURE IM_spInside_Del(IN SessionID VARCHAR(20), IN MRowID VARCHAR(20)
 BEGIN
     DELETE i FROM IM_tblEntryItem i WHERE i.MRowID = MRowID;
     DELETE m FROM IM_tblEntry m WHERE m.MRowID = MRowID;
-    DELETE v FROM GA_tblEntryDev v WHERE v.MRowID = MRowID;
-    DELETE e FROM GA_tblEntry e WHERE e.MRowID = MRowID;
+    CALL GA_spEntry_Del(MRowID);
 END //
 
 -- One line of the grid, staged under SessionID (RowState Deleted: the line is dropped on save; a new line gets its RowID here).

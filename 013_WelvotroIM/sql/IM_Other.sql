@@ -254,8 +254,7 @@ BEGIN
     DELETE a FROM IM_tblAlterItem a JOIN IM_tblEntryItem i ON i.RowID = a.RowID WHERE i.MRowID = MRowID;
     DELETE i FROM IM_tblEntryItem i WHERE i.MRowID = MRowID;
     DELETE a FROM IM_tblAlter a WHERE a.MRowID = MRowID;
-    DELETE v FROM GA_tblEntryDev v WHERE v.MRowID = MRowID;
-    DELETE e FROM GA_tblEntry e WHERE e.MRowID = MRowID;
+    CALL GA_spEntry_Del(MRowID);
 END //
 
 -- The header of the issue (ISID) or receipt (IRID) requisition that an adjustment carries out.

@@ -103,6 +103,7 @@ BEGIN
        AND (NOT IFNULL(IsBranch, 0) OR IFNULL(BranchID, '') = '' OR e.BranchID = BranchID);
     DELETE i FROM IM_tblEntryItem i JOIN IM_ttDel d ON d.MRowID = i.MRowID;
     DELETE m FROM IM_tblEntry m JOIN IM_ttDel d ON d.MRowID = m.MRowID;
+    DELETE g FROM GA_tblEntryDetail g JOIN IM_ttDel d ON d.MRowID = g.MRowID;
     DELETE e FROM GA_tblEntry e JOIN IM_ttDel d ON d.MRowID = e.MRowID;
     DROP TEMPORARY TABLE IF EXISTS IM_ttDel;
 END //

@@ -172,11 +172,14 @@ BEGIN
     SELECT vID AS MRowID, vDoc AS DocumentID, TRUE AS IsReturn;
 END //
 
+-- Deletes the voucher with its lines; its own debt document (DebtID its MRowID) goes with them once no line carries it.
 CREATE PROCEDURE GA_spEntry_Del(IN MRowID VARCHAR(20))
 BEGIN
     DELETE d FROM GA_tblEntryDetail d WHERE d.MRowID = MRowID;
     DELETE v FROM GA_tblEntryDev v WHERE v.MRowID = MRowID;
     DELETE e FROM GA_tblEntry e WHERE e.MRowID = MRowID;
+    DELETE l FROM DM_tblDebtList l
+     WHERE l.DebtID = MRowID AND NOT EXISTS (SELECT 1 FROM GA_tblEntryDetail d WHERE d.DebtID = l.DebtID AND d.SessionID = '');
 END //
 
 -- Posts the entries to the ledger: one voucher (MRowID), or all of TransID/BranchID ('' or '%' all) between Date1 and Date2. A module

@@ -108,7 +108,7 @@ BEGIN
     DELETE f FROM MM_tblProductF f WHERE f.MRowID = MRowID;
     DELETE m FROM MM_tblProductM m WHERE m.MRowID = MRowID;
     DELETE p FROM MM_tblProduct p WHERE p.MRowID = MRowID;
-    DELETE e FROM GA_tblEntry e WHERE e.MRowID = MRowID;
+    CALL GA_spEntry_Del(MRowID);
 END //
 
 -- The product, scrap and service lines of receipt MRowID (IsTemp: those staged under the session given as MRowID), with the item's
