@@ -69,10 +69,6 @@ BEGIN
         'WHERE e.MRowID IN (SELECT s.MRowID FROM CZ_tblSelectedList s WHERE s.SessionID = ?) OR e.MRowID = ? ORDER BY e.DocumentID, i.iRow'), SessionID);
 END //
 
-DELIMITER ;
-
-DELIMITER //
-
 -- Counts (IST): z<OutputName>_IM_tmpRecord, the count's store and its counted lines.
 CREATE PROCEDURE IM_prtRecord(IN SessionID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN

@@ -39,11 +39,6 @@ Public Class IM_clsRequireGet
             .SqlParaAdd("@TransID", TransID2)
             .SqlParaAdd("@Where", where)
             ListData = .ReturnDataTable
-            ' MM's and EM's orders number and date themselves as OrderID and OrderDate; the picker reads DocumentID and DocumentDate.
-            If Not ListData.Columns.Contains("DocumentID") AndAlso ListData.Columns.Contains("OrderID") Then
-                ListData.Columns.Add("DocumentID", GetType(String), "OrderID")
-                ListData.Columns.Add("DocumentDate", GetType(Date), "OrderDate")
-            End If
             ListBind.DataSource = ListData
         End With
     End Sub

@@ -174,9 +174,10 @@ BEGIN
 END //
 
 -- Orders -----------------------------------------------------------------------------------------------------
+-- The order list (alias O in the screen's Where); number and date also as DocumentID/DocumentDate, which IM's pickers read.
 CREATE PROCEDURE EM_spOrder_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
-    SET @EM_sql = CONCAT('SELECT O.* FROM (SELECT o.MRowID, o.OrderID, o.OrderDate, o.Memo1, o.Memo2, o.DepartID, o.BranchID, o.ModelID, ',
+    SET @EM_sql = CONCAT('SELECT O.* FROM (SELECT o.MRowID, o.OrderID, o.OrderDate, o.OrderID AS DocumentID, o.OrderDate AS DocumentDate, o.Memo1, o.Memo2, o.DepartID, o.BranchID, o.ModelID, ',
                          'o.WorkID, IFNULL(w.WorkName1, '''') AS WorkName1, IFNULL(w.iWork, 0) AS iWork, o.StaffID, o.iApp, o.iClosed, ',
                          '(SELECT COUNT(*) FROM EM_tblResult r WHERE r.EOMRowID = o.MRowID) AS ProgrEO, o.TransID, o.CreatorID, o.CreatedDate ',
                          'FROM EM_tblOrder o LEFT JOIN EM_tblWork w ON w.WorkID = o.WorkID) O ',

@@ -102,11 +102,12 @@ ALTER TABLE MM_tmpOrderM ADD SessionID VARCHAR(20) NOT NULL FIRST, DROP PRIMARY 
 
 DELIMITER //
 
--- The orders of TransID (every order for a caller that is not itself an order, MO or OO) that Where selects (alias M = the order; A = the user's right on its branch, read by the list's Except).
+-- The orders of TransID (every order for a caller that is not itself an order, MO or OO) that Where selects (alias M = the order; A = the user's right on its branch, read by the list's Except);
+-- number and date also as DocumentID/DocumentDate, which IM's pickers read.
 CREATE PROCEDURE MM_spOrder_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
     SET @MM_user = IFNULL(UserID, ''), @MM_trans = IFNULL(TransID, '');
-    SET @MM_sql = CONCAT('SELECT M.* FROM (SELECT o.*, DATE_FORMAT(o.OrderDate, ''%Y/%m'') AS PeriodID, ',
+    SET @MM_sql = CONCAT('SELECT M.* FROM (SELECT o.*, DATE_FORMAT(o.OrderDate, ''%Y/%m'') AS PeriodID, o.OrderID AS DocumentID, o.OrderDate AS DocumentDate, ',
         'IFNULL(c.ObjectName1, '''') AS ObjectName1, 0 AS ProcPer, 0 AS iColor, 0 AS ProgrMF, 0 AS ProgrMM, ',
         '(SELECT IFNULL(SUM(f.QtyUM1), 0) FROM MM_tblOrderF f WHERE f.MRowID = o.MRowID AND f.IsScrap = 0) AS QtyUM1 ',
         'FROM MM_tblOrder o LEFT JOIN CL_tblObjectList c ON c.ObjectID = o.ObjectID ',
