@@ -196,13 +196,15 @@ Public Class YPTests
                                          Sub(f) Session.Press(Session.Find(Of Control)(f, "JS_PrintBar1"), "btnPrint"))
     End Sub
 
-    ' YPWW, YPW9, YPW32: the weaving line keeps its workers on the machine line and its quantity from the scale; the wage run
-    ' pays the line's two workers equally, and the period's report shows the weighed quantity.
+    ' YPWW, YPW9, YPW32, YPW31: the weaving line keeps its workers on the machine line and its quantity from the report and the
+    ' scale (a roll weighed on the line, SS_frmScaleWeave, the weight typed while the scale is paused); the wage run pays the line's
+    ' two workers equally, the period's report shows the report's and weighed quantity, and the day's report lists the line's weavers.
     <Fact>
     Public Sub WeavingLine_PaysTheLinesWorkersAndReportsTheWeighedQuantity()
         Plant()
         Exec("INSERT INTO HR_tblEmpList (EmpRowID, EmpID, EmpName) VALUES ('YPER2', 'YPE2', 'Công nhân thử 2') ON DUPLICATE KEY UPDATE EmpID = 'YPE2'")
         Exec("INSERT IGNORE INTO HR_tblEmpJob (RowID, EmpRowID, DepartID, Date1) VALUES ('YPTJ1', 'YPER1', 'YPD1', '2020-01-01'), ('YPTJ2', 'YPER2', 'YPD1', '2020-01-01')")
+        Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1, UMID1, UMID2, UMID3) VALUES ('YPROLL', 'Cuộn dệt thử', 'KG', 'KG', 'KG')")
         JS_dtEmp2 = Nothing
         Exec("DELETE w FROM YP_tblDailyList d JOIN YP_tblDailyWork w ON w.MRowID = d.MRowID WHERE d.TransID = 'YPW'")
         Exec("DELETE FROM YP_tblWageCalc WHERE TransID = 'YPW'")
@@ -213,7 +215,8 @@ Public Class YPTests
         Session.Enter(screen, "slkDepartID", "YPD1")
         Session.Enter(screen, "slkMacCateID", "YPCAT")
         Session.Enter(screen, "optShift", "1N1")
-        Session.Press(Session.Find(Of Control)(screen, "JS_PrintBar1"), "btnPrint")
+        Dim bar = Session.Find(Of Control)(screen, "JS_PrintBar1")
+        Session.Press(bar, "btnPrint")
         Session.Press(screen, "btnEdit")
         Dim items = Session.Find(Of GridView)(screen, "dgbItem")
         items.SetRowCellValue(0, "QtyUM1SS", 2210D)
@@ -221,25 +224,30 @@ Public Class YPTests
         items.SetRowCellValue(0, "Emp1ID", "YPE1")
         items.SetRowCellValue(0, "Emp2ID", "YPE2")
         Session.Press(screen, "btnSave")
-        Assert.Equal(2245D, CDec(Value("SELECT w.SalaQty1 FROM YP_tblDailyWork w JOIN YP_tblDailyList d ON d.MRowID = w.MRowID WHERE d.TransID = 'YPW' AND d.DepartID = 'YPD1'")))
+        Exec("UPDATE YP_tblDailyWork w JOIN YP_tblDailyList d ON d.MRowID = w.MRowID SET w.ViewI3ID = 'YPROLL' WHERE d.TransID = 'YPW' AND d.DepartID = 'YPD1'")
+        Session.Press(bar, "btnPrint")
+        Call New Welvotro.SS.SS_clsSetup With {.UserID = JS_LoginID, .PortName = "", .IsPause2 = True}.DataSave()
+        items = Session.Find(Of GridView)(screen, "dgbItem")
+        WhileShown(Of Welvotro.SS.SS_frmScaleWeave)(
+            Sub() GetType(GridView).GetMethod("OnRowCellClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).
+                      Invoke(items, {0, items.Columns("QtyUM1EB"), MouseButtons.Left, 2, Point.Empty}),
+            Sub(f)
+                Session.Enter(f, "nudKgGross", 41D)
+                Session.Enter(f, "nudKgPack2", 1D)
+                Session.Enter(f, "nudQtyUM1", 40D)
+                Session.Press(f, "btnSave")
+            End Sub)
+        Assert.Equal(2285D, CDec(Value("SELECT w.SalaQty1 FROM YP_tblDailyWork w JOIN YP_tblDailyList d ON d.MRowID = w.MRowID WHERE d.TransID = 'YPW' AND d.DepartID = 'YPD1'")))
         WageRun("YPW9")
-        Assert.Equal({28062.5D, 28062.5D}, {"YPER1", "YPER2"}.Select(Function(e) CDec(Value("SELECT SUM(SalaAmt) FROM YP_tblWageCalc WHERE TransID = 'YPW' AND EmpRowID = '" & e & "'"))))
-        screen = Session.Open("YPW32")
-        Session.Press(Session.Find(Of Control)(screen, "JS_PrintBar1"), "btnGrid")
-        Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
-        Dim row = Enumerable.Range(0, grid.RowCount).Select(Function(i) grid.GetDataRow(i)).Single(Function(r) CStr(r("DepartID")) = "YPD1")
-        Assert.Equal({2210D, 2245D}, {CDec(row("QtyUM1IV")), CDec(row("SalaQty1"))})
-    End Sub
-
-    ' YPW31: each machine line of the day shows the workers of its report and sub-shift beneath it.
-    <Fact>
-    Public Sub Weave31_ShowsTheLinesWithTheirWorkers()
-        Lines()
-        Dim screen = Session.Open("YPW31")
-        Session.Press(Session.Find(Of Control)(screen, "JS_PrintBar1"), "btnGrid")
-        Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
-        Dim row = Enumerable.Range(0, grid.RowCount).Select(Function(i) grid.GetDataRow(i)).Single(Function(r) CStr(r("DepartID")) = "YPD2")
-        Assert.Equal({"YPE1"}, row.GetChildRows("Material").Select(Function(r) CStr(r("EmpID"))))
+        Assert.Equal({28562.5D, 28562.5D}, {"YPER1", "YPER2"}.Select(Function(e) CDec(Value("SELECT SUM(SalaAmt) FROM YP_tblWageCalc WHERE TransID = 'YPW' AND EmpRowID = '" & e & "'"))))
+        For Each code In {"YPW32", "YPW31"}
+            screen = Session.Open(code)
+            Session.Press(Session.Find(Of Control)(screen, "JS_PrintBar1"), "btnGrid")
+            Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
+            Dim row = Enumerable.Range(0, grid.RowCount).Select(Function(i) grid.GetDataRow(i)).Single(Function(r) CStr(r("DepartID")) = "YPD1")
+            Assert.Equal({2250D, 2285D}, {CDec(row("QtyUM1IV")), CDec(row("SalaQty1"))})
+            If code = "YPW31" Then Assert.Equal({"YPE1", "YPE2"}, row.GetChildRows("Material").Select(Function(r) CStr(r("EmpID"))).OrderBy(Function(x) x))
+        Next
     End Sub
 
     ' YPY34: the wage rate report shows each worker's rate on the latest sheet of the department dated on or before its date.

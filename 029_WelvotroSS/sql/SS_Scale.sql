@@ -25,7 +25,7 @@ CREATE TABLE SS_tmpItemScale (
 
 -- Weaving rolls weighed (one row a roll line RowID of the weaving document MRowID).
 CREATE TABLE SS_tblWeaveSave (
-    RowID       VARCHAR(20)   NOT NULL PRIMARY KEY,
+    RowID       VARCHAR(40)   NOT NULL PRIMARY KEY,
     MRowID      VARCHAR(20)   NOT NULL DEFAULT '',
     MachineID   VARCHAR(50)   NOT NULL DEFAULT '',
     Emp1RowID   VARCHAR(20)   NOT NULL DEFAULT '',
@@ -122,7 +122,7 @@ END //
 
 -- A roll weighed on its weaving line: saved again it replaces the row; the line of the weaving report (YP_tblDailyWork) takes
 -- its workers, end-of-shift quantities, wage quantities and roll count.
-CREATE PROCEDURE SS_spWeaveSave_Save(IN RowID VARCHAR(20), IN MRowID VARCHAR(20), IN MachineID VARCHAR(50), IN Emp1RowID VARCHAR(20),
+CREATE PROCEDURE SS_spWeaveSave_Save(IN RowID VARCHAR(40), IN MRowID VARCHAR(20), IN MachineID VARCHAR(50), IN Emp1RowID VARCHAR(20),
     IN Emp2RowID VARCHAR(20), IN Emp3RowID VARCHAR(20), IN Emp4RowID VARCHAR(20), IN ViewI3ID VARCHAR(50), IN ShiftSub VARCHAR(10),
     IN KgPack1 DECIMAL(18,4), IN KgPack2 DECIMAL(18,4), IN KgNet DECIMAL(18,4), IN QtyUM1EB DECIMAL(18,4), IN QtyUM2EB DECIMAL(18,4),
     IN QtyUM3EB DECIMAL(18,4), IN SalaQty1 DECIMAL(18,4), IN SalaQty2 DECIMAL(18,4), IN RollCount INT, IN IsPaused BOOLEAN,

@@ -6,7 +6,8 @@
 DELIMITER //
 
 -- The machine lines of TransID from Date1 to Date2 (ShiftCode '' or '%' every shift) into YP_tmpOut: the quantity as the line's
--- screen records it (weaving: weighed on the scale, QtyUM1SS), and iRowID, the report and sub-shift that the workers share.
+-- screen records it (weaving: the end-of-shift quantity, QtyUM1SS, and the rolls weighed on the scale, QtyUM1EB), and iRowID, the
+-- key that the line's workers share (weaving: the line's own, as the line keeps its weavers; else the report and sub-shift).
 CREATE PROCEDURE YP_spRptWork(IN TransID VARCHAR(10), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(50), IN MacCateID VARCHAR(50),
     IN ModelID VARCHAR(50), IN ProdLineID VARCHAR(50), IN MachineID VARCHAR(50), IN ShiftCode VARCHAR(10), IN ItemID VARCHAR(50))
 BEGIN
@@ -15,8 +16,9 @@ BEGIN
     SELECT d.WorkDate, d.ShiftCode, w.ShiftSub, d.DepartID, IFNULL(o.ObjectName1, '') AS DepartName, d.MacCateID, w.MachineID,
            IFNULL(c.MachineName1, '') AS MachineName1, IFNULL(c.ModelID, '') AS ModelID, IFNULL(c.ProdLineID, '') AS ProdLineID,
            w.ViewI3ID AS ItemID, IFNULL(i.ItemName1, '') AS ItemName1, w.StepID, w.UMID1, w.UMID2,
-           IF(d.TransID = 'YPW', w.QtyUM1SS, w.QtyUM1IV) AS QtyUM1IV, IF(d.TransID = 'YPW', w.QtyUM2SS, w.QtyUM2IV) AS QtyUM2IV, w.AdjQty1,
-           w.AdjQty2, w.SalaQty1, w.SalaQty2, w.SpeedMac, w.HourRun, w.HourStop, w.WorkHour, w.Remark, CONCAT(w.MRowID, w.ShiftSub) AS iRowID
+           IF(d.TransID = 'YPW', w.QtyUM1SS + w.QtyUM1EB, w.QtyUM1IV) AS QtyUM1IV, IF(d.TransID = 'YPW', w.QtyUM2SS + w.QtyUM2EB, w.QtyUM2IV) AS QtyUM2IV,
+           w.AdjQty1, w.AdjQty2, w.SalaQty1, w.SalaQty2, w.SpeedMac, w.HourRun, w.HourStop, w.WorkHour, w.Remark,
+           IF(d.TransID = 'YPW', w.RowID, CONCAT(w.MRowID, w.ShiftSub)) AS iRowID
       FROM YP_tblDailyList d
       JOIN YP_tblDailyWork w ON w.MRowID = d.MRowID
       LEFT JOIN EM_tblMachine c ON c.MachineID = w.MachineID
@@ -28,22 +30,29 @@ BEGIN
      ORDER BY d.WorkDate, w.MachineID, w.ShiftSub, w.ViewI3ID;
 END //
 
--- The workers of TransID's reports from Date1 to Date2 into YP_tmpOut, with the iRowID of the machine lines they work on.
+-- The workers of TransID's reports from Date1 to Date2 into YP_tmpOut, with the iRowID of the machine lines they work on: the
+-- report's workers of a sub-shift (YP_tblDailyEmp) and, as the wage run reads them, those kept on a machine line (EmpRow1ID..4).
 CREATE PROCEDURE YP_spRptEmp(IN TransID VARCHAR(10), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(50), IN MacCateID VARCHAR(50),
     IN ProdLineID VARCHAR(50), IN ShiftCode VARCHAR(10))
 BEGIN
     DROP TEMPORARY TABLE IF EXISTS YP_tmpOut;
     CREATE TEMPORARY TABLE YP_tmpOut AS
-    SELECT d.WorkDate, d.ShiftCode, e.ShiftSub, d.DepartID, IFNULL(o.ObjectName1, '') AS DepartName, e.ProdLineID, e.MachineID,
-           IFNULL(h.EmpID, '') AS EmpID, IFNULL(h.EmpName, '') AS EmpName, e.KindID, e.StepID, e.SalaHour,
-           CONCAT(e.MRowID, e.ShiftSub) AS iRowID
+    SELECT d.WorkDate, d.ShiftCode, x.ShiftSub, d.DepartID, IFNULL(o.ObjectName1, '') AS DepartName, x.ProdLineID, x.MachineID,
+           IFNULL(h.EmpID, '') AS EmpID, IFNULL(h.EmpName, '') AS EmpName, x.KindID, x.StepID, x.SalaHour, x.iRowID
       FROM YP_tblDailyList d
-      JOIN YP_tblDailyEmp e ON e.MRowID = d.MRowID
-      LEFT JOIN HR_tblEmpList h ON h.EmpRowID = e.EmpRowID
+      JOIN (SELECT e.MRowID, e.ShiftSub, e.ProdLineID, e.MachineID, e.EmpRowID, e.KindID, e.StepID, e.SalaHour,
+                   CONCAT(e.MRowID, e.ShiftSub) AS iRowID
+              FROM YP_tblDailyEmp e
+            UNION ALL
+            SELECT w.MRowID, w.ShiftSub, IFNULL(c.ProdLineID, ''), w.MachineID, ELT(n.seq, w.EmpRow1ID, w.EmpRow2ID, w.EmpRow3ID, w.EmpRow4ID),
+                   ELT(n.seq, w.Kind1ID, w.Kind2ID, w.Kind3ID, w.Kind4ID), ELT(n.seq, w.Step1ID, w.Step2ID, w.Step3ID, w.Step4ID), 0, w.RowID
+              FROM YP_tblDailyWork w JOIN seq_1_to_4 n LEFT JOIN EM_tblMachine c ON c.MachineID = w.MachineID
+             WHERE ELT(n.seq, w.EmpRow1ID, w.EmpRow2ID, w.EmpRow3ID, w.EmpRow4ID) <> '') x ON x.MRowID = d.MRowID
+      LEFT JOIN HR_tblEmpList h ON h.EmpRowID = x.EmpRowID
       LEFT JOIN CL_tblObjectList o ON o.ObjectID = d.DepartID
      WHERE YP_fnPick(TransID, d.TransID) AND d.WorkDate BETWEEN Date1 AND Date2 AND YP_fnPick(DepartID, d.DepartID)
-       AND YP_fnPick(MacCateID, d.MacCateID) AND YP_fnPick(ProdLineID, e.ProdLineID) AND YP_fnPick(ShiftCode, d.ShiftCode)
-     ORDER BY d.WorkDate, e.ProdLineID, e.ShiftSub, h.EmpID;
+       AND YP_fnPick(MacCateID, d.MacCateID) AND YP_fnPick(ProdLineID, x.ProdLineID) AND YP_fnPick(ShiftCode, d.ShiftCode)
+     ORDER BY d.WorkDate, x.ProdLineID, x.ShiftSub, h.EmpID;
 END //
 
 CREATE PROCEDURE YP_rpt31Yarn(IN SessionID VARCHAR(50), IN WorkDate DATE, IN DepartID VARCHAR(50), IN MacCateID VARCHAR(50), IN ModelID VARCHAR(50), IN ProdLineID VARCHAR(50), IN MachineID VARCHAR(50), IN ShiftCode VARCHAR(10), IN ItemID VARCHAR(50), IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
