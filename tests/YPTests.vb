@@ -311,9 +311,10 @@ Public Class YPTests
         Session.Press(f, "btnSave")
     End Sub
 
-    ' YPYO: on the other work sheet, the first worker put on a line brings the worker's row key and name.
+    ' YPYO, YPY37: on the other work sheet, the first worker put on a line brings the worker's row key and name; saved, the
+    ' wages-by-worker report filtered on that worker lists the line with the worker.
     <Fact>
-    Public Sub ItemSheet1_TheLinesWorkerBringsTheName()
+    Public Sub ItemSheet1_TheLinesWorkerBringsTheNameAndReachesTheReport()
         Plant()
         Exec("INSERT IGNORE INTO HR_tblEmpJob (RowID, EmpRowID, DepartID, Date1) VALUES ('YPTJ1', 'YPER1', 'YPD1', '2020-01-01')")
         JS_dtEmp2 = Nothing
@@ -325,6 +326,15 @@ Public Class YPTests
         Click(lines)
         lines.SetRowCellValue(0, "Emp01ID", "YPE1")
         Assert.Equal({"YPER1", "Công nhân thử"}, {CStr(lines.GetRowCellValue(0, "EmpRow01ID")), CStr(lines.GetRowCellValue(0, "EmpName"))})
+        lines.SetRowCellValue(0, "SalaUMID", "YKG")
+        lines.SetRowCellValue(0, "SalaQty", 37D)
+        Session.Enter(screen, "txtMemo1", "YPT sheet O")
+        Session.Press(screen, "btnSave")
+        screen = Session.Open("YPY37")
+        Session.Find(Of Welvotro.AP.AP_ucPrintListed)(screen, "AP_EmpList1").Text = "YPE1"
+        Session.Press(Session.Find(Of Control)(screen, "JS_PrintBar1"), "btnGrid")
+        Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
+        Assert.Contains("YPE1 37", Enumerable.Range(0, grid.RowCount).Select(Function(i) CStr(grid.GetRowCellValue(i, "EmpID")) & " " & CDec(grid.GetRowCellValue(i, "SalaQty")).ToString("0")))
     End Sub
 
     ' YPCP: the wage price sheet's department picker puts the picked department on the sheet's workers page; saved, the sheet

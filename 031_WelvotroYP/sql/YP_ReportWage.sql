@@ -132,7 +132,8 @@ BEGIN
     CALL YP_spOut(OutputName, 'tmp39Weave', IsReturn);
 END //
 
--- The other work sheets' lines of the line's menus (MenuID starting with TransID), one row a line and worker.
+-- The other work sheets' lines of the line's menus (MenuID starting with TransID), one row a line and worker: the sheet's own
+-- workers (YP_tblItemSheetEmp, sheet G) or those on the line (EmpRow01ID..20, sheets O and L).
 CREATE PROCEDURE YP_rpt37Other(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(50), IN EmpID VARCHAR(50),
     IN SeriesID VARCHAR(50), IN ProductID VARCHAR(50), IN StepID VARCHAR(50), IN IsReturn BOOLEAN, IN UserID VARCHAR(20),
     IN TransID VARCHAR(10), IN OutputName VARCHAR(100))
@@ -144,7 +145,12 @@ BEGIN
            IFNULL(h.EmpID, '') AS EmpID, IFNULL(h.EmpName, '') AS EmpName, IFNULL(e.SalaHour, 0) AS EmpHour, s.Memo1, d.Remark
       FROM YP_tblItemSheet s
       JOIN YP_tblItemSheetDetail d ON d.MRowID = s.MRowID
-      LEFT JOIN YP_tblItemSheetEmp e ON e.MRowID = s.MRowID
+      LEFT JOIN (SELECT g.MRowID, '' AS DRowID, g.EmpRowID, g.SalaHour FROM YP_tblItemSheetEmp g
+                 UNION ALL
+                 SELECT x.MRowID, x.RowID, ELT(n.seq, x.EmpRow01ID, x.EmpRow02ID, x.EmpRow03ID, x.EmpRow04ID, x.EmpRow05ID, x.EmpRow06ID,
+                        x.EmpRow07ID, x.EmpRow08ID, x.EmpRow09ID, x.EmpRow10ID, x.EmpRow11ID, x.EmpRow12ID, x.EmpRow13ID, x.EmpRow14ID,
+                        x.EmpRow15ID, x.EmpRow16ID, x.EmpRow17ID, x.EmpRow18ID, x.EmpRow19ID, x.EmpRow20ID), 0
+                   FROM YP_tblItemSheetDetail x JOIN seq_1_to_20 n) e ON e.MRowID = s.MRowID AND e.DRowID IN ('', d.RowID) AND e.EmpRowID <> ''
       LEFT JOIN HR_tblEmpList h ON h.EmpRowID = e.EmpRowID
       LEFT JOIN CL_tblObjectList o ON o.ObjectID = s.DepartID
       LEFT JOIN CL_tblItemList i ON i.ItemID = d.ItemID
