@@ -527,6 +527,34 @@ Public Class YPTests
         Assert.Equal({400D, 150D, 250D}, {1, 2, 3}.Select(Function(n) CDec(row("DynYPST" & n))))
     End Sub
 
+    ' YPC41, YPW61, YPW63: output counts against the order line that the daily report names: of two lines of one item, the
+    ' coating line's 300 made leaves 700 of the first and all 400 of the second. The weaving plan's line has made the weaving
+    ' line's end-of-shift, weighed and adjusted quantities; the plan's orders list the order with the quantity put on the plan.
+    <Fact>
+    Public Sub Orders_SetTheOutputAgainstEachOrderLineAndPlan()
+        Orders()
+        Exec("INSERT IGNORE INTO MM_tblOrderF (RowID, MRowID, FItemID, QtyUM1) VALUES ('YPTMOF2', 'YPTMO', 'YPITEM', 400)")
+        Exec("DELETE w, d FROM YP_tblDailyList d LEFT JOIN YP_tblDailyWork w ON w.MRowID = d.MRowID WHERE d.DepartID = 'YPD1' AND d.ShiftCode = '2D' AND d.TransID IN ('YPC', 'YPW')")
+        Exec("INSERT INTO YP_tblDailyList (MRowID, TransID, DepartID, MacCateID, WorkDate, ShiftCode) VALUES ('YPTOC', 'YPC', 'YPD1', 'YPCAT', CURDATE(), '2D'), ('YPTOW', 'YPW', 'YPD1', 'YPCAT', CURDATE(), '2D')")
+        Exec("INSERT INTO YP_tblDailyWork (RowID, MRowID, ShiftSub, MachineID, MOfRowID, QtyUM1IV) VALUES ('YPTOC1', 'YPTOC', '2D1', 'YPMAC1', 'YPTMOF1', 300)")
+        Exec("INSERT INTO YP_tblDailyWork (RowID, MRowID, ShiftSub, MachineID, ViewI3ID, QtyUM1SS, QtyUM1EB, AdjQty1) VALUES ('YPTOW1', 'YPTOW', '2D1', 'YPMAC1', 'YPITEM', 1200, 300, 20)")
+        Exec("INSERT INTO YP_tblDailySche (RowID, MRowID, MachineID, MOfRowID, Time1, Time2, QtyUM1) VALUES ('YPTOW2', 'YPTOW', 'YPMAC1', 'YPTMOF1', NOW(), NOW(), 1600)")
+        Dim rows = Function(code As String, grid As String, shift As String)
+                       Dim screen = Session.Open(code)
+                       If shift <> "" Then
+                           Session.Enter(screen, "slkDepartID", "YPD1")
+                           Session.Enter(screen, "slkMacCateID", "YPCAT")
+                           Session.Enter(screen, "optShift", shift)
+                       End If
+                       Session.Press(Session.Find(Of Control)(screen, "JS_PrintBar1"), "btnGrid")
+                       Dim view = Session.Find(Of GridView)(screen, grid)
+                       Return Enumerable.Range(0, view.RowCount).Select(Function(i) view.GetDataRow(i)).Where(Function(r) CStr(r("OrderID")) = "YPMO1").ToList()
+                   End Function
+        Assert.Equal({"1000 700", "400 400"}, rows("YPC41", "dgbGrid", "").Select(Function(r) CDec(r("QtyOrder")).ToString("0") & " " & CDec(r("QtyOwed")).ToString("0")).OrderBy(Function(x) x))
+        Assert.Equal(1520D, CDec(rows("YPW61", "dgbDetail", "").Single(Function(r) CStr(r("StageID")) = "YPW")("QtyDone")))
+        Assert.Equal(1600D, CDec(rows("YPW63", "dgbList", "2D").Single()("QtySche")))
+    End Sub
+
     ''' <summary>Today's night shift of department YPD2 on every line: a daily report with machine YPMAC1's line of YPITEM and worker YPE1, a schedule line
     ''' of order YPMO1, worker YPE1's wage share, and the line's wage price of YPMAC1 from yesterday.</summary>
     Private Shared Sub Lines()

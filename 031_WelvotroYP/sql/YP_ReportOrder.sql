@@ -1,5 +1,5 @@
 -- YP's reports on the orders: 41-43 what the coating line still owes of the open production orders (each order line's quantity
--- against what the line's daily reports made of its item since the order's date); 51 the open sales order lines with the print
+-- against what the line's daily reports made on that order line, MOfRowID); 51 the open sales order lines with the print
 -- condition that the printing lines set on them (YP_tblTracking; TrackName1 ready or not).
 
 DELIMITER //
@@ -10,7 +10,7 @@ BEGIN
     CREATE TEMPORARY TABLE YP_tmpOut AS
     SELECT o.OrderID, o.OrderDate, f.FItemID AS ItemID, IFNULL(i.ItemName1, '') AS ItemName1, f.QtyUM1 AS QtyOrder,
            IFNULL((SELECT SUM(w.QtyUM1IV + w.AdjQty1) FROM YP_tblDailyWork w JOIN YP_tblDailyList d ON d.MRowID = w.MRowID
-                    WHERE d.TransID = TransID AND w.ViewI3ID = f.FItemID AND d.WorkDate >= IFNULL(o.OrderDate, '1900-01-01')), 0) AS QtyDone,
+                    WHERE d.TransID = TransID AND w.MOfRowID = f.RowID), 0) AS QtyDone,
            CAST(0 AS DECIMAL(18,4)) AS QtyOwed
       FROM MM_tblOrderF f
       JOIN MM_tblOrder o ON o.MRowID = f.MRowID AND o.TransID = 'MO' AND o.iClosed = 0

@@ -1,6 +1,7 @@
 -- YP's reports on the shift schedules (YP_tblDailySche) against the production orders and the daily reports: each schedule line
 -- with its line (StageID: the plan's TransID), customer's sales order, production order and item, the order's quantity, the
--- quantity put on the schedule and what the daily report of the same plan (same header) made of that item on that machine.
+-- quantity put on the schedule and what the daily report of the same plan (same header) made of that item on that machine (its
+-- stock-in, on the weaving line its end-of-shift and weighed quantities, plus the adjustment).
 -- 61: the plans of TransID ('' every line) from PlanDate1 to PlanDate2 (1: by line, 2: by order); 62: one plan's lines; 63: one
 -- plan's production orders with what is left to put on a schedule; 91: every open order's lines by line (StageID '' every one).
 
@@ -14,7 +15,7 @@ BEGIN
            IFNULL(c.ObjectName1, '') AS ObjectName1, IFNULL(so.OrderID, '') AS SOID, IFNULL(o.OrderID, '') AS OrderID,
            IFNULL(f.FItemID, '') AS RItemID, IFNULL(f.FItemID, '') AS FItemID, IFNULL(f.FItemID, '') AS ItemID,
            IFNULL(i.ItemName1, '') AS ItemName1, IFNULL(f.QtyUM1, 0) AS QtyOrder, s.QtyUM1 AS QtySche,
-           IFNULL((SELECT SUM(w.QtyUM1IV + w.AdjQty1) FROM YP_tblDailyWork w
+           IFNULL((SELECT SUM(IF(d.TransID = 'YPW', w.QtyUM1SS + w.QtyUM1EB, w.QtyUM1IV) + w.AdjQty1) FROM YP_tblDailyWork w
                     WHERE w.MRowID = d.MRowID AND w.MachineID = s.MachineID AND w.ViewI3ID = f.FItemID), 0) AS QtyDone,
            s.Time1, s.Time2, s.Remark
       FROM YP_tblDailySche s
