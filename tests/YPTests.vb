@@ -83,6 +83,16 @@ Public Class YPTests
         Assert.Contains("YPD1", Enumerable.Range(0, list.RowCount).Select(Function(i) CStr(list.GetRowCellValue(i, "DepartID"))))
     End Sub
 
+    ' YPMR and YPSR: the membrane line's and the cutting line's wage rate sheets open side by side.
+    <Fact>
+    Public Sub WageRate_TheCuttingLinesOpensBesideTheMembraneLines()
+        Dim main = Session.Open("YPMR").MdiParent
+        JS_dtAllow = Nothing
+        Welvotro.AP.AP_Menu.MenuMdi(New JS_MenuAllow With {.MenuID = "YPSR"})
+        Application.DoEvents()
+        Assert.Equal(2, main.MdiChildren.OfType(Of YP_frmWageRate)().Count())
+    End Sub
+
     ' YPZC: each capacity category is a row; its daily quantity is saved and shown on reopening. A row whose two units are the
     ' same with two different quantities is refused, and nothing is saved.
     <Fact>

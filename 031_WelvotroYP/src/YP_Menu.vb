@@ -231,7 +231,7 @@ Public Module YP_Menu
             Case "YPSP"
                 f = New YP_frmWagePrice() : f.Name = "YP_frmWagePriceS" : f.Text += ": Hàng cắt, Lộn và PE"
             Case "YPSR"
-                f = New YP_frmWageRate() : f.Name = "YP_frmWageRateM" : f.Text += ": Hàng cắt, Lộn và PE"
+                f = New YP_frmWageRate() : f.Name = "YP_frmWageRateS" : f.Text += ": Hàng cắt, Lộn và PE"
             Case "YPS31"
                 f = New YP_rpt31Split()
             Case "YPS32"
