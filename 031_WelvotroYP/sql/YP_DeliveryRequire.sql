@@ -69,7 +69,7 @@ CREATE PROCEDURE YP_rpt41Truck(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2
 BEGIN
     DROP TEMPORARY TABLE IF EXISTS YP_tmpOut;
     CREATE TEMPORARY TABLE YP_tmpOut AS
-    SELECT q.DevDate, q.DevTruckID, q.DevShipNo, q.TransIV, e.DocumentID AS EntryID, e.DocumentDate, e.ObjectID,
+    SELECT q.DevDate, q.DevTruckID, q.DevShipNo, q.TransIV, e.DocumentID AS EntryID, e.DocumentID, e.DocumentDate, e.ObjectID,
            IFNULL(o.ObjectName1, '') AS ObjectName1, i.ItemID, IFNULL(t.ItemName1, '') AS ItemName1, i.QtyUM1, i.QtyUM2,
            IM_fnQtyRS(i.RowID) AS QtyUM1RS, q.DevAddr, i.Remark1
       FROM GA_tblEntry e

@@ -65,7 +65,8 @@ CREATE PROCEDURE YP_rpt63General(IN MenuID VARCHAR(20), IN MRowID VARCHAR(20), I
 BEGIN
     DROP TEMPORARY TABLE IF EXISTS YP_tmpOut;
     CREATE TEMPORARY TABLE YP_tmpOut AS
-    SELECT o.OrderID, f.FItemID AS ItemID, IFNULL(i.ItemName1, '') AS ItemName1, f.QtyUM1 AS QtyOrder,
+    SELECT o.OrderID, o.ObjectID, IFNULL(i.ItemGrpID, '') AS ItemGrpID, f.FItemID AS MItemID, f.FItemID AS ItemID,
+           IFNULL(i.ItemName1, '') AS ItemName1, f.QtyUM1 AS QtyOrder,
            IFNULL((SELECT SUM(s.QtyUM1) FROM YP_tblDailySche s WHERE s.MOfRowID = f.RowID AND s.MRowID = MRowID), 0) AS QtySche,
            f.QtyUM1 - IFNULL((SELECT SUM(s.QtyUM1) FROM YP_tblDailySche s WHERE s.MOfRowID = f.RowID), 0) AS QtyLeft
       FROM MM_tblOrderF f

@@ -137,7 +137,7 @@ Public Class YP_rpt41Truck
             .SqlParaClear()
             .SqlCmdType = CommandType.Text
             .SqlText = "SELECT * FROM [z" & JS_OutputName & "_YP_tmp41Truck1]
-                ORDER BY ObjectID, DocumentDate, EntryID, ItemID"
+                ORDER BY ObjectID, DocumentDate, DocumentID, ItemID"
             DataRpt = .ReturnDataTable
         End With
 

@@ -140,7 +140,7 @@ Public Class YP_rpt63General
             .SqlCmdType = CommandType.Text
             .SqlParaClear()
             ' Reads the same output table RunSP fills, so it shows only the last run.
-            .SqlText = "SELECT * FROM [" & "z" & JS_OutputName & "_YP_tmp63General] ORDER BY OrderID, ItemID"
+            .SqlText = "SELECT * FROM [" & "z" & JS_OutputName & "_YP_tmp63General] ORDER BY ItemGrpID, ObjectID, OrderID, MItemID"
             ListData = .ReturnDataTable()
         End With
         dgcList.DataSource = ListData
