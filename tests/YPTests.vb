@@ -83,6 +83,16 @@ Public Class YPTests
         Assert.Contains("YPD1", Enumerable.Range(0, list.RowCount).Select(Function(i) CStr(list.GetRowCellValue(i, "DepartID"))))
     End Sub
 
+    ' YPMR and YPSR: the membrane line's and the cutting line's wage rate sheets open side by side.
+    <Fact>
+    Public Sub WageRate_TheCuttingLinesOpensBesideTheMembraneLines()
+        Dim main = Session.Open("YPMR").MdiParent
+        JS_dtAllow = Nothing
+        Welvotro.AP.AP_Menu.MenuMdi(New JS_MenuAllow With {.MenuID = "YPSR"})
+        Application.DoEvents()
+        Assert.Equal(2, main.MdiChildren.OfType(Of YP_frmWageRate)().Count())
+    End Sub
+
     ' YPZC: each capacity category is a row; its daily quantity is saved and shown on reopening. A row whose two units are the
     ' same with two different quantities is refused, and nothing is saved.
     <Fact>
@@ -196,13 +206,15 @@ Public Class YPTests
                                          Sub(f) Session.Press(Session.Find(Of Control)(f, "JS_PrintBar1"), "btnPrint"))
     End Sub
 
-    ' YPWW, YPW9, YPW32: the weaving line keeps its workers on the machine line and its quantity from the scale; the wage run
-    ' pays the line's two workers equally, and the period's report shows the weighed quantity.
+    ' YPWW, YPW9, YPW32, YPW31: the weaving line keeps its workers on the machine line and its quantity from the report and the
+    ' scale (a roll weighed on the line, SS_frmScaleWeave, the weight typed while the scale is paused); the wage run pays the line's
+    ' two workers equally, the period's report shows the report's and weighed quantity, and the day's report lists the line's weavers.
     <Fact>
     Public Sub WeavingLine_PaysTheLinesWorkersAndReportsTheWeighedQuantity()
         Plant()
         Exec("INSERT INTO HR_tblEmpList (EmpRowID, EmpID, EmpName) VALUES ('YPER2', 'YPE2', 'Công nhân thử 2') ON DUPLICATE KEY UPDATE EmpID = 'YPE2'")
         Exec("INSERT IGNORE INTO HR_tblEmpJob (RowID, EmpRowID, DepartID, Date1) VALUES ('YPTJ1', 'YPER1', 'YPD1', '2020-01-01'), ('YPTJ2', 'YPER2', 'YPD1', '2020-01-01')")
+        Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1, UMID1, UMID2, UMID3) VALUES ('YPROLL', 'Cuộn dệt thử', 'KG', 'KG', 'KG')")
         JS_dtEmp2 = Nothing
         Exec("DELETE w FROM YP_tblDailyList d JOIN YP_tblDailyWork w ON w.MRowID = d.MRowID WHERE d.TransID = 'YPW'")
         Exec("DELETE FROM YP_tblWageCalc WHERE TransID = 'YPW'")
@@ -213,7 +225,8 @@ Public Class YPTests
         Session.Enter(screen, "slkDepartID", "YPD1")
         Session.Enter(screen, "slkMacCateID", "YPCAT")
         Session.Enter(screen, "optShift", "1N1")
-        Session.Press(Session.Find(Of Control)(screen, "JS_PrintBar1"), "btnPrint")
+        Dim bar = Session.Find(Of Control)(screen, "JS_PrintBar1")
+        Session.Press(bar, "btnPrint")
         Session.Press(screen, "btnEdit")
         Dim items = Session.Find(Of GridView)(screen, "dgbItem")
         items.SetRowCellValue(0, "QtyUM1SS", 2210D)
@@ -221,25 +234,30 @@ Public Class YPTests
         items.SetRowCellValue(0, "Emp1ID", "YPE1")
         items.SetRowCellValue(0, "Emp2ID", "YPE2")
         Session.Press(screen, "btnSave")
-        Assert.Equal(2245D, CDec(Value("SELECT w.SalaQty1 FROM YP_tblDailyWork w JOIN YP_tblDailyList d ON d.MRowID = w.MRowID WHERE d.TransID = 'YPW' AND d.DepartID = 'YPD1'")))
+        Exec("UPDATE YP_tblDailyWork w JOIN YP_tblDailyList d ON d.MRowID = w.MRowID SET w.ViewI3ID = 'YPROLL' WHERE d.TransID = 'YPW' AND d.DepartID = 'YPD1'")
+        Session.Press(bar, "btnPrint")
+        Call New Welvotro.SS.SS_clsSetup With {.UserID = JS_LoginID, .PortName = "", .IsPause2 = True}.DataSave()
+        items = Session.Find(Of GridView)(screen, "dgbItem")
+        WhileShown(Of Welvotro.SS.SS_frmScaleWeave)(
+            Sub() GetType(GridView).GetMethod("OnRowCellClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).
+                      Invoke(items, {0, items.Columns("QtyUM1EB"), MouseButtons.Left, 2, Point.Empty}),
+            Sub(f)
+                Session.Enter(f, "nudKgGross", 41D)
+                Session.Enter(f, "nudKgPack2", 1D)
+                Session.Enter(f, "nudQtyUM1", 40D)
+                Session.Press(f, "btnSave")
+            End Sub)
+        Assert.Equal(2285D, CDec(Value("SELECT w.SalaQty1 FROM YP_tblDailyWork w JOIN YP_tblDailyList d ON d.MRowID = w.MRowID WHERE d.TransID = 'YPW' AND d.DepartID = 'YPD1'")))
         WageRun("YPW9")
-        Assert.Equal({28062.5D, 28062.5D}, {"YPER1", "YPER2"}.Select(Function(e) CDec(Value("SELECT SUM(SalaAmt) FROM YP_tblWageCalc WHERE TransID = 'YPW' AND EmpRowID = '" & e & "'"))))
-        screen = Session.Open("YPW32")
-        Session.Press(Session.Find(Of Control)(screen, "JS_PrintBar1"), "btnGrid")
-        Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
-        Dim row = Enumerable.Range(0, grid.RowCount).Select(Function(i) grid.GetDataRow(i)).Single(Function(r) CStr(r("DepartID")) = "YPD1")
-        Assert.Equal({2210D, 2245D}, {CDec(row("QtyUM1IV")), CDec(row("SalaQty1"))})
-    End Sub
-
-    ' YPW31: each machine line of the day shows the workers of its report and sub-shift beneath it.
-    <Fact>
-    Public Sub Weave31_ShowsTheLinesWithTheirWorkers()
-        Lines()
-        Dim screen = Session.Open("YPW31")
-        Session.Press(Session.Find(Of Control)(screen, "JS_PrintBar1"), "btnGrid")
-        Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
-        Dim row = Enumerable.Range(0, grid.RowCount).Select(Function(i) grid.GetDataRow(i)).Single(Function(r) CStr(r("DepartID")) = "YPD2")
-        Assert.Equal({"YPE1"}, row.GetChildRows("Material").Select(Function(r) CStr(r("EmpID"))))
+        Assert.Equal({28562.5D, 28562.5D}, {"YPER1", "YPER2"}.Select(Function(e) CDec(Value("SELECT SUM(SalaAmt) FROM YP_tblWageCalc WHERE TransID = 'YPW' AND EmpRowID = '" & e & "'"))))
+        For Each code In {"YPW32", "YPW31"}
+            screen = Session.Open(code)
+            Session.Press(Session.Find(Of Control)(screen, "JS_PrintBar1"), "btnGrid")
+            Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
+            Dim row = Enumerable.Range(0, grid.RowCount).Select(Function(i) grid.GetDataRow(i)).Single(Function(r) CStr(r("DepartID")) = "YPD1")
+            Assert.Equal({2250D, 2285D}, {CDec(row("QtyUM1IV")), CDec(row("SalaQty1"))})
+            If code = "YPW31" Then Assert.Equal({"YPE1", "YPE2"}, row.GetChildRows("Material").Select(Function(r) CStr(r("EmpID"))).OrderBy(Function(x) x))
+        Next
     End Sub
 
     ' YPY34: the wage rate report shows each worker's rate on the latest sheet of the department dated on or before its date.
@@ -303,9 +321,10 @@ Public Class YPTests
         Session.Press(f, "btnSave")
     End Sub
 
-    ' YPYO: on the other work sheet, the first worker put on a line brings the worker's row key and name.
+    ' YPYO, YPY37: on the other work sheet, the first worker put on a line brings the worker's row key and name; saved, the
+    ' wages-by-worker report filtered on that worker lists the line with the worker.
     <Fact>
-    Public Sub ItemSheet1_TheLinesWorkerBringsTheName()
+    Public Sub ItemSheet1_TheLinesWorkerBringsTheNameAndReachesTheReport()
         Plant()
         Exec("INSERT IGNORE INTO HR_tblEmpJob (RowID, EmpRowID, DepartID, Date1) VALUES ('YPTJ1', 'YPER1', 'YPD1', '2020-01-01')")
         JS_dtEmp2 = Nothing
@@ -317,6 +336,15 @@ Public Class YPTests
         Click(lines)
         lines.SetRowCellValue(0, "Emp01ID", "YPE1")
         Assert.Equal({"YPER1", "Công nhân thử"}, {CStr(lines.GetRowCellValue(0, "EmpRow01ID")), CStr(lines.GetRowCellValue(0, "EmpName"))})
+        lines.SetRowCellValue(0, "SalaUMID", "YKG")
+        lines.SetRowCellValue(0, "SalaQty", 37D)
+        Session.Enter(screen, "txtMemo1", "YPT sheet O")
+        Session.Press(screen, "btnSave")
+        screen = Session.Open("YPY37")
+        Session.Find(Of Welvotro.AP.AP_ucPrintListed)(screen, "AP_EmpList1").Text = "YPE1"
+        Session.Press(Session.Find(Of Control)(screen, "JS_PrintBar1"), "btnGrid")
+        Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
+        Assert.Contains("YPE1 37", Enumerable.Range(0, grid.RowCount).Select(Function(i) CStr(grid.GetRowCellValue(i, "EmpID")) & " " & CDec(grid.GetRowCellValue(i, "SalaQty")).ToString("0")))
     End Sub
 
     ' YPCP: the wage price sheet's department picker puts the picked department on the sheet's workers page; saved, the sheet
@@ -507,6 +535,34 @@ Public Class YPTests
         Assert.NotNull(grid.Columns("DynYPST3"))
         Dim row = Enumerable.Range(0, grid.RowCount).Select(Function(i) grid.GetDataRow(i)).Single(Function(r) CStr(r("SOdRowID")) = "YPTSOD")
         Assert.Equal({400D, 150D, 250D}, {1, 2, 3}.Select(Function(n) CDec(row("DynYPST" & n))))
+    End Sub
+
+    ' YPC41, YPW61, YPW63: output counts against the order line that the daily report names: of two lines of one item, the
+    ' coating line's 300 made leaves 700 of the first and all 400 of the second. The weaving plan's line has made the weaving
+    ' line's end-of-shift, weighed and adjusted quantities; the plan's orders list the order with the quantity put on the plan.
+    <Fact>
+    Public Sub Orders_SetTheOutputAgainstEachOrderLineAndPlan()
+        Orders()
+        Exec("INSERT IGNORE INTO MM_tblOrderF (RowID, MRowID, FItemID, QtyUM1) VALUES ('YPTMOF2', 'YPTMO', 'YPITEM', 400)")
+        Exec("DELETE w, d FROM YP_tblDailyList d LEFT JOIN YP_tblDailyWork w ON w.MRowID = d.MRowID WHERE d.DepartID = 'YPD1' AND d.ShiftCode = '2D' AND d.TransID IN ('YPC', 'YPW')")
+        Exec("INSERT INTO YP_tblDailyList (MRowID, TransID, DepartID, MacCateID, WorkDate, ShiftCode) VALUES ('YPTOC', 'YPC', 'YPD1', 'YPCAT', CURDATE(), '2D'), ('YPTOW', 'YPW', 'YPD1', 'YPCAT', CURDATE(), '2D')")
+        Exec("INSERT INTO YP_tblDailyWork (RowID, MRowID, ShiftSub, MachineID, MOfRowID, QtyUM1IV) VALUES ('YPTOC1', 'YPTOC', '2D1', 'YPMAC1', 'YPTMOF1', 300)")
+        Exec("INSERT INTO YP_tblDailyWork (RowID, MRowID, ShiftSub, MachineID, ViewI3ID, QtyUM1SS, QtyUM1EB, AdjQty1) VALUES ('YPTOW1', 'YPTOW', '2D1', 'YPMAC1', 'YPITEM', 1200, 300, 20)")
+        Exec("INSERT INTO YP_tblDailySche (RowID, MRowID, MachineID, MOfRowID, Time1, Time2, QtyUM1) VALUES ('YPTOW2', 'YPTOW', 'YPMAC1', 'YPTMOF1', NOW(), NOW(), 1600)")
+        Dim rows = Function(code As String, grid As String, shift As String)
+                       Dim screen = Session.Open(code)
+                       If shift <> "" Then
+                           Session.Enter(screen, "slkDepartID", "YPD1")
+                           Session.Enter(screen, "slkMacCateID", "YPCAT")
+                           Session.Enter(screen, "optShift", shift)
+                       End If
+                       Session.Press(Session.Find(Of Control)(screen, "JS_PrintBar1"), "btnGrid")
+                       Dim view = Session.Find(Of GridView)(screen, grid)
+                       Return Enumerable.Range(0, view.RowCount).Select(Function(i) view.GetDataRow(i)).Where(Function(r) CStr(r("OrderID")) = "YPMO1").ToList()
+                   End Function
+        Assert.Equal({"1000 700", "400 400"}, rows("YPC41", "dgbGrid", "").Select(Function(r) CDec(r("QtyOrder")).ToString("0") & " " & CDec(r("QtyOwed")).ToString("0")).OrderBy(Function(x) x))
+        Assert.Equal(1520D, CDec(rows("YPW61", "dgbDetail", "").Single(Function(r) CStr(r("StageID")) = "YPW")("QtyDone")))
+        Assert.Equal(1600D, CDec(rows("YPW63", "dgbList", "2D").Single()("QtySche")))
     End Sub
 
     ''' <summary>Today's night shift of department YPD2 on every line: a daily report with machine YPMAC1's line of YPITEM and worker YPE1, a schedule line

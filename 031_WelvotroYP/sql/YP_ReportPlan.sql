@@ -1,6 +1,7 @@
 -- YP's reports on the shift schedules (YP_tblDailySche) against the production orders and the daily reports: each schedule line
 -- with its line (StageID: the plan's TransID), customer's sales order, production order and item, the order's quantity, the
--- quantity put on the schedule and what the daily report of the same plan (same header) made of that item on that machine.
+-- quantity put on the schedule and what the daily report of the same plan (same header) made of that item on that machine (its
+-- stock-in, on the weaving line its end-of-shift and weighed quantities, plus the adjustment).
 -- 61: the plans of TransID ('' every line) from PlanDate1 to PlanDate2 (1: by line, 2: by order); 62: one plan's lines; 63: one
 -- plan's production orders with what is left to put on a schedule; 91: every open order's lines by line (StageID '' every one).
 
@@ -14,7 +15,7 @@ BEGIN
            IFNULL(c.ObjectName1, '') AS ObjectName1, IFNULL(so.OrderID, '') AS SOID, IFNULL(o.OrderID, '') AS OrderID,
            IFNULL(f.FItemID, '') AS RItemID, IFNULL(f.FItemID, '') AS FItemID, IFNULL(f.FItemID, '') AS ItemID,
            IFNULL(i.ItemName1, '') AS ItemName1, IFNULL(f.QtyUM1, 0) AS QtyOrder, s.QtyUM1 AS QtySche,
-           IFNULL((SELECT SUM(w.QtyUM1IV + w.AdjQty1) FROM YP_tblDailyWork w
+           IFNULL((SELECT SUM(IF(d.TransID = 'YPW', w.QtyUM1SS + w.QtyUM1EB, w.QtyUM1IV) + w.AdjQty1) FROM YP_tblDailyWork w
                     WHERE w.MRowID = d.MRowID AND w.MachineID = s.MachineID AND w.ViewI3ID = f.FItemID), 0) AS QtyDone,
            s.Time1, s.Time2, s.Remark
       FROM YP_tblDailySche s
@@ -64,7 +65,8 @@ CREATE PROCEDURE YP_rpt63General(IN MenuID VARCHAR(20), IN MRowID VARCHAR(20), I
 BEGIN
     DROP TEMPORARY TABLE IF EXISTS YP_tmpOut;
     CREATE TEMPORARY TABLE YP_tmpOut AS
-    SELECT o.OrderID, f.FItemID AS ItemID, IFNULL(i.ItemName1, '') AS ItemName1, f.QtyUM1 AS QtyOrder,
+    SELECT o.OrderID, o.ObjectID, IFNULL(i.ItemGrpID, '') AS ItemGrpID, f.FItemID AS MItemID, f.FItemID AS ItemID,
+           IFNULL(i.ItemName1, '') AS ItemName1, f.QtyUM1 AS QtyOrder,
            IFNULL((SELECT SUM(s.QtyUM1) FROM YP_tblDailySche s WHERE s.MOfRowID = f.RowID AND s.MRowID = MRowID), 0) AS QtySche,
            f.QtyUM1 - IFNULL((SELECT SUM(s.QtyUM1) FROM YP_tblDailySche s WHERE s.MOfRowID = f.RowID), 0) AS QtyLeft
       FROM MM_tblOrderF f
