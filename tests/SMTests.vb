@@ -305,20 +305,19 @@ Public Class SMTests
         Assert.Equal({Item & " 10"}, stock())
     End Sub
 
-    ' The return's note picker lists the customer's approved note; its line, ticked, comes into the return as the quantity left.
+    ' The return's note picker lists the customer's approved note; its line, ticked, comes into the return as the quantity left,
+    ' and the return saves it against the note.
     <Fact>
-    Public Sub Return_PickingANoteTakesItsLine()
+    Public Sub Return_PickingANoteTakesItsLineAndSavesIt()
         Clear()
         Dim note = Session.Find(Of Control)(EnterNote("SI"), "txtDocumentID").Text
         Exec("UPDATE GA_tblEntry SET iApp = 3 WHERE DocumentID = '" & note & "'")
-        NoteAccounts()
-        Dim screen = Session.Open("ST")
-        Session.Press(screen, "btnAdd")
-        For Each box In {"slkObjectID", "slkDebtObjID"}
-            Session.Enter(screen, box, Customer)
-        Next
+        Dim screen = NewNote("ST")
         PickFrom(Of Welvotro.SM.SM_frmReturnGSI)(screen, "txtSIID", "DocumentID", note)
         Assert.Equal(note & " " & Item & " 2", Session.Find(Of Control)(screen, "txtSIID").Text & " " & Cell(screen, "dgvItem", "ItemID") & " " & Cell(screen, "dgvItem", "QtyUM"))
+        Save(screen)
+        Assert.Equal({note & " 2"}, Rows("SELECT CONCAT(n.DocumentID, ' ', ROUND(d.QtyUM)) FROM SM_tblDeliveryItem d JOIN GA_tblEntry e ON e.MRowID = d.MRowID AND e.TransID = 'ST' " &
+                                        "JOIN SM_tblDeliverySub b ON b.RowID = d.RowID JOIN GA_tblEntry n ON n.MRowID = b.SIMRowID WHERE e.ObjectID = '" & Customer & "'"))
     End Sub
 
     ' A note saved on its screen posts its lines on its own debt document; deleted from the screen, it leaves neither behind.

@@ -139,7 +139,7 @@ BEGIN
            IF(d.QtyUM = 0, 0, d.QtyUM3 * q.QtyLeft / d.QtyUM) AS QtyUM3, d.UnitUM, ROUND(d.UnitUM * q.QtyLeft, 2) AS OrglAmt,
            ROUND(d.UnitUM * q.QtyLeft * e.OrglRate, 0) AS BaseAmt, 0 AS PercentDis, 0 AS OrglAmtDis, 0 AS BaseAmtDis,
            ROUND(d.UnitUM * q.QtyLeft, 2) AS OrglAmtBefVat, ROUND(d.UnitUM * q.QtyLeft * e.OrglRate, 0) AS BaseAmtBefVat, d.VatID,
-           0 AS OrglAmtVat, 0 AS BaseAmtVat, d.StoreID, d.LocalID, d.IvmAcctID, d.OffAcctID, d.SaleAcctID, d.DisAcctID, d.ProjID,
+           0 AS OrglAmtVat, 0 AS BaseAmtVat, d.StoreID, d.LocalID, d.IvmAcctID, d.OffAcctID, d.SaleAcctID, d.DisAcctID, d.ProjID, '' AS SignalID,
            IF(d.QtyUM1 = 0, d.CostUM1, IFNULL(k.CostAmt, d.CostAmt) / d.QtyUM1) AS CostUM1, d.CostUM2,
            IF(d.QtyUM = 0, 0, IFNULL(k.CostAmt, d.CostAmt) * q.QtyLeft / d.QtyUM) AS CostAmt, IFNULL(b.Remark1, '') AS Remark1, IFNULL(b.Remark2, '') AS Remark2, 0 AS iRow,
            IFNULL((SELECT so.OrderID FROM SM_tblOrder so WHERE so.MRowID = b.SOMRowID), '') AS SOID, '' AS RSID,
