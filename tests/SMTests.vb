@@ -564,20 +564,21 @@ Public Class SMTests
         Assert.Equal(0, Proc("SM_spPriceRange_Set", "SessionID", "T7S6", "TransID", "SI", "SellDate", Today, "BranchID", JS_BranchID, "OrglID", "USD").Rows.Count)
     End Sub
 
-    ' The selling cost screen works out the receiver's commission on the period's notes once their sales reach the policy line's value.
+    ' The selling cost screen works out, on the policy picked there and its dates, the receiver's commission on the period's notes
+    ' once their sales reach the policy line's value.
     <Fact>
-    Public Sub ResultCom_CalcPaysTheCommissionOnceTheSalesReachTheValue()
+    Public Sub ResultCom_CalcOnThePickedPolicyPaysTheCommissionOnceTheSalesReachTheValue()
         Clear()
         Stage("T7S7", Item, 4D, 100D)
         SaveNote("T7S7", "")
         Exec("INSERT INTO SM_tblMatrixCom (MRowID, MatrixID, CalcID, Date1, Date2, Memo1, iApp) VALUES ('T7MC', 'T7C-2', 'C04', CURDATE(), CURDATE(), 'T7 hoa hồng', 3)")
         Exec("INSERT INTO SM_tblMatrixComItem (MRowID, ReceiverID, ItemID, SaleValue, SaleCom) VALUES ('T7MC', '" & Staff & "', '" & Item & "', 400, 5), ('T7MC', '" & Customer & "', '" & Item & "', 500, 5)")
-        Dim cost As New Welvotro.SM.SM_clsResultCom
-        cost.ListLoad(" WHERE (G.MRowID='none')")
-        Dim row = cost.ListAdd()
-        row("BranchID") = JS_BranchID : row("MComID") = "T7MC"
-        cost.ItemCalc()
-        Assert.Equal({Staff & " 400 20"}, cost.ItemData.Rows.Cast(Of DataRow).Select(Function(r) r("ReceiverID") & " " & CDec(r("SaleAmt")).ToString("0") & " " & CDec(r("ComAmt")).ToString("0")).ToArray())
+        Dim screen = Session.Open("SRC")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "cmbMatrixID", "T7C-2")
+        Tools(screen)
+        Session.Press(screen, "btnCalc")
+        Assert.Equal({Staff & " 400 20"}, Grid(screen, "dgvItem", "ReceiverID", "SaleAmt", "ComAmt"))
     End Sub
     ' The note's price button: of the policies that apply to the customer (those listing it or no one) the price from the largest
     ' quantity the line reaches; the policy listing another customer only is passed over.

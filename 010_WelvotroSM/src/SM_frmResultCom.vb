@@ -592,6 +592,8 @@ Public Class SM_frmResultCom
 
     Private Sub btnCalc_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCalc.Click
         With List
+            ' The policy and dates that picking it put in the boxes go into the row that ItemCalc reads.
+            .ListWrite()
             .ItemCalc()
             ' The grid is rebound after the calculation so it shows the recalculated item table.
             dgcItem.DataSource = .ItemData
