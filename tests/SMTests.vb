@@ -400,9 +400,10 @@ Public Class SMTests
         Assert.Equal(Item & " 10", Cell(reopened, "dgvItem", "ItemID") & " " & Cell(reopened, "dgvItem", "QtyUM1"))
     End Sub
 
-    ' The invoice takes the lines of the sales note typed in, priced as on the note; saved, it comes back on reopen.
+    ' The invoice takes the lines of the sales note typed in, priced as on the note; saved, it comes back on reopen. Its VAT invoice
+    ' (InvVat) prints its number and its own line, at 0% VAT.
     <Fact>
-    Public Sub Invoice_SavesTheTypedNotesLinesAndItComesBackOnReopen()
+    Public Sub Invoice_SavesTheTypedNotesLinesAndPrintsThemOnItsVatInvoice()
         Clear()
         Stage("T7S11", Item, 4D, 100D)
         Dim note = SaveNote("T7S11", "")
@@ -416,10 +417,13 @@ Public Class SMTests
         Take(screen, "txtSIID", "T7SI-11")
         Session.Enter(screen, "cmbDebtAcctID", "131T7")
         Session.Enter(screen, "cmbVatAcctID", "3331T7")
+        Session.Enter(screen, "txtInvNo", "0000711")
         Save(screen)
         Dim reopened = Session.Open("SV")
         Pick(reopened, "Memo1", "T7 hóa đơn")
         Assert.Equal(Item & " 4 400", Cell(reopened, "dgvItem", "ItemID") & " " & Cell(reopened, "dgvItem", "QtyUM") & " " & Cell(reopened, "dgvItem", "OrglAmt"))
+        Print(reopened, "FRGAINV01")
+        Assert.Equal({"0000711 Hàng thử 400 0 400"}, Rows("SELECT CONCAT(InvNo, ' ', Remark1, ' ', ROUND(BaseAmtBefVat), ' ', ROUND(BaseAmtVat), ' ', ROUND(BaseAmtAftVat)) FROM `z" & JS_OutputName & "_GA_tmpInvoice1`"))
     End Sub
 
     ' Prints the reopened document as the template picked in the screen's print dialog, which the timer answers.

@@ -45,8 +45,8 @@ BEGIN
     CALL SM_spDelivery_Find('', 'SI', CONCAT(' WHERE (G.DocumentID = ', QUOTE(IFNULL(SIID, '')), ')'));
 END //
 
--- Adds or changes an invoice and puts the lines staged under SessionID in place of its old ones; returns MRowID, DocumentID,
--- IsReturn. An empty number with IsAutoID gets the next one on FixedID.
+-- Adds or changes an invoice and puts the lines and the invoice data (GA_tblEntryDev) staged under SessionID in place of its old
+-- ones; returns MRowID, DocumentID, IsReturn. An empty number with IsAutoID gets the next one on FixedID.
 CREATE PROCEDURE SM_spInvoice_Save(IN MRowID VARCHAR(20), IN DocumentID VARCHAR(50), IN DocumentDate DATETIME, IN Memo1 VARCHAR(250),
     IN Memo2 VARCHAR(250), IN ObjectID VARCHAR(50), IN BranchID VARCHAR(10), IN TransID VARCHAR(10), IN OrglID VARCHAR(10),
     IN OrglRate DECIMAL(18,4), IN iData TINYINT, IN iApp TINYINT, IN DebtDate DATETIME, IN DebtObjID VARCHAR(50), IN PaymentID VARCHAR(50),
@@ -72,6 +72,10 @@ BEGIN
        SET s.DebtDate = DebtDate, s.DebtObjID = IFNULL(DebtObjID, ''), s.PaymentID = IFNULL(PaymentID, ''),
            s.DebtAcctID = IFNULL(DebtAcctID, ''), s.VatAcctID = IFNULL(VatAcctID, ''), s.StaffID = IFNULL(StaffID, ''), s.ProjID = IFNULL(ProjID, '')
      WHERE s.MRowID = vID;
+    IF EXISTS (SELECT 1 FROM GA_tblEntryDev v WHERE v.SessionID = SessionID) THEN
+        DELETE v FROM GA_tblEntryDev v WHERE v.MRowID = vID AND v.SessionID = '';
+        UPDATE GA_tblEntryDev v SET v.MRowID = vID, v.SessionID = '' WHERE v.SessionID = SessionID;
+    END IF;
     DELETE i FROM SM_tblInvoiceItem i WHERE i.MRowID = vID;
     UPDATE SM_tblInvoiceItem i SET i.MRowID = vID, i.SessionID = '' WHERE i.SessionID = SessionID AND i.MRowID = '';
     SELECT vID AS MRowID, vDoc AS DocumentID, TRUE AS IsReturn;

@@ -67,7 +67,8 @@ END //
 DELIMITER ;
 
 -- The VAT invoice of the vouchers picked under SessionID (the parts' InvVat print option, TransID the caller's kind): the invoice data
--- of each voucher (GA_tblEntryDev, else the lines') with its lines that carry VAT figures; z<OutputName>_GA_tmpInvoice1/2.
+-- of each voucher (GA_tblEntryDev, else the lines') with its lines that carry VAT figures, an invoice SV with its own item lines
+-- (SM_tblInvoiceItem, as EV's invoice of it reads them) at any VAT rate; z<OutputName>_GA_tmpInvoice1/2.
 DELIMITER //
 
 CREATE PROCEDURE GA_prtInvoice(IN TransID VARCHAR(10), IN SessionID VARCHAR(20), IN OutputName VARCHAR(100))
@@ -84,7 +85,16 @@ BEGIN
            d.BaseAmtBefVat + d.BaseAmtVat AS BaseAmtAftVat
       FROM GA_tblEntry e
       JOIN CZ_tblSelectedList s ON s.SessionID = SessionID AND s.MRowID = e.MRowID
-      JOIN GA_tblEntryDetail d ON d.MRowID = e.MRowID AND d.SessionID = '' AND (d.BaseAmtBefVat <> 0 OR d.BaseAmtVat <> 0)
+      JOIN (SELECT x.MRowID, x.InvName, x.InvAddr, x.InvCode, x.InvSeri, x.InvNo, x.InvDate, x.InvMode, x.iRow, x.Remark1, x.VatID,
+                   x.BaseAmtBefVat, x.BaseAmtVat
+              FROM CZ_tblSelectedList xs JOIN GA_tblEntry xe ON xe.MRowID = xs.MRowID AND xe.TransID <> 'SV'
+              JOIN GA_tblEntryDetail x ON x.MRowID = xs.MRowID AND x.SessionID = '' AND (x.BaseAmtBefVat <> 0 OR x.BaseAmtVat <> 0)
+             WHERE xs.SessionID = SessionID
+            UNION ALL
+            SELECT i.MRowID, '', '', '', '', '', NULL, '', n.iRow, IFNULL(c.ItemName1, n.ItemID), i.VatID, i.BaseAmtBefVat, i.BaseAmtVat
+              FROM CZ_tblSelectedList xs JOIN SM_tblInvoiceItem i ON i.MRowID = xs.MRowID AND i.SessionID = ''
+              JOIN SM_tblDeliveryItem n ON n.RowID = i.RowID LEFT JOIN CL_tblItemList c ON c.ItemID = n.ItemID
+             WHERE xs.SessionID = SessionID) d ON d.MRowID = e.MRowID
       LEFT JOIN GA_tblEntryDev v ON v.MRowID = e.MRowID AND v.SessionID = ''
       LEFT JOIN CL_tblObjectList o ON o.ObjectID = e.ObjectID
      WHERE IFNULL(TransID, '') = '' OR e.TransID = TransID
