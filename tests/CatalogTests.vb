@@ -557,6 +557,31 @@ Public Class CatalogTests
         Assert.Contains(PrintOf(screen), Function(l) l.StartsWith("T9W Quy tắc thử"))
     End Sub
 
+    ' A plan item of a machine category saves in the unit the category's output is measured in (that of the category's standard
+    ' plan item, MMC); in another unit the check refuses it with its own message.
+    <Fact>
+    Public Sub ItemPlan_SavesInItsCategorysUnitAndRefusesAnother()
+        Parents()
+        Exec("INSERT IGNORE INTO CL_tblItemUM (UMID, UMName1) VALUES ('T9U2', 'Kg')")
+        Exec("INSERT IGNORE INTO EM_tblCategory (MacCateID, MacCateName1) VALUES ('T9MC', 'Loại máy thử')")
+        Exec("INSERT IGNORE INTO CL_tblItemPlan (ItemPlanID, ItemPlanName1, UMID) VALUES ('T9IP1', 'Kế hoạch chuẩn', 'T9U')")
+        Exec("INSERT IGNORE INTO MM_tblCapacityCate (MacCateID, ItemPlanID, PlanHourStd, PlanMonDay) VALUES ('T9MC', 'T9IP1', 10, 26)")
+        Exec("DELETE FROM CL_tblItemPlan WHERE ItemPlanID = 'T9IP2'")
+        Using Session.Answer(DialogResult.Yes)
+            Dim screen = Session.Open("CLIP")
+            Session.Press(screen, "btnAdd")
+            Session.Enter(screen, "txtItemPlanID", "T9IP2")
+            Session.Enter(screen, "txtItemPlanName1", "Kế hoạch máy")
+            Session.Enter(screen, "cmbMacCateID", "T9MC")
+            Session.Enter(screen, "cmbUMID", "T9U2")
+            Session.Press(screen, "btnSave")
+            Assert.Equal("Anh/Chị chọn Đvt không khớp với Đvt đo năng suất của Phân loại máy.", JS_ErrorPro.GetError(Session.Find(Of Control)(screen, "cmbUMID")))
+            Session.Enter(screen, "cmbUMID", "T9U")
+            Session.Press(screen, "btnSave")
+        End Using
+        Assert.Equal({"T9MC T9U"}, Lines("SELECT CONCAT(MacCateID, ' ', UMID) FROM CL_tblItemPlan WHERE ItemPlanID = 'T9IP2'"))
+    End Sub
+
     Private Shared Function Lines(sql As String) As String()
         With JS_SVR
             .SqlCmdType = CommandType.Text

@@ -103,11 +103,15 @@ BEGIN
 END //
 
 -- Categories ------------------------------------------------------------------------------------------------
+-- Each category with its machines' output a day (PlanDayMax) and the unit it is measured in (UMID): that of the category's standard
+-- plan item, its first in MMC's category standards (MM_tblCapacityCate), as MM_fnMacDayMax and MM_spCapacity_Load take it.
 CREATE PROCEDURE EM_spCategory_Find(IN `Where` TEXT)
 BEGIN
     SET @EM_sql = CONCAT('SELECT Q.* FROM (SELECT t.MacCateID, t.MacCateName1, t.MacCateName2, t.IsMaint, t.IsTest, t.IsCap, t.IsLocked, ',
                          't.CreatorID, t.CreatedDate, (SELECT IFNULL(SUM(MM_fnMacDayMax(e.MachineID)), 0) FROM EM_tblMachine e LEFT JOIN EM_tblModel m ON m.ModelID = e.ModelID ',
-                         'WHERE e.IsLocked = 0 AND COALESCE(NULLIF(e.MacCateID, ''''), m.MacCateID) = t.MacCateID) AS PlanDayMax FROM EM_tblCategory t) Q ', IFNULL(`Where`, ''), ' ORDER BY Q.MacCateID');
+                         'WHERE e.IsLocked = 0 AND COALESCE(NULLIF(e.MacCateID, ''''), m.MacCateID) = t.MacCateID) AS PlanDayMax, ',
+                         'IFNULL((SELECT p.UMID FROM MM_tblCapacityCate k JOIN CL_tblItemPlan p ON p.ItemPlanID = k.ItemPlanID ',
+                         'WHERE k.MacCateID = t.MacCateID ORDER BY k.ItemPlanID LIMIT 1), '''') AS UMID FROM EM_tblCategory t) Q ', IFNULL(`Where`, ''), ' ORDER BY Q.MacCateID');
     PREPARE EM_stmt FROM @EM_sql;
     EXECUTE EM_stmt;
     DEALLOCATE PREPARE EM_stmt;
