@@ -582,6 +582,24 @@ Public Class CatalogTests
         Assert.Equal({"T9MC T9U"}, Lines("SELECT CONCAT(MacCateID, ' ', UMID) FROM CL_tblItemPlan WHERE ItemPlanID = 'T9IP2'"))
     End Sub
 
+    ' Two lots entered in turn on the lot list are two rows, each under its own key.
+    <Fact>
+    Public Sub ItemLot_KeepsTwoNewLotsApart()
+        Parents()
+        Exec("DELETE FROM CL_tblItemLot WHERE LotNo LIKE 'T9GL-%'")
+        Using Session.Answer(DialogResult.Yes)
+            Dim screen = Session.Open("CLIL")
+            For Each lot In {"T9GL-001", "T9GL-002"}
+                Session.Press(screen, "btnAdd")
+                For Each pair In {"cmbItemID=T9I0", "cmbObjMfdID=T9O0", "txtLotNo=" & lot}
+                    Session.Enter(screen, pair.Split("="c)(0), pair.Split("="c)(1))
+                Next
+                Session.Press(screen, "btnSave")
+            Next
+        End Using
+        Assert.Equal({"T9GL-001", "T9GL-002"}, Lines("SELECT LotNo FROM CL_tblItemLot WHERE LotNo LIKE 'T9GL-%' AND LotID <> '' ORDER BY LotNo"))
+    End Sub
+
     Private Shared Function Lines(sql As String) As String()
         With JS_SVR
             .SqlCmdType = CommandType.Text

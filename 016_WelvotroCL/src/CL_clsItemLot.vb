@@ -178,6 +178,8 @@ Public Class CL_clsItemLot
         ' 保存函数，保存到数据库
         Dim H As DataRow = ListPosition()
         Dim _TempData As New DataTable
+        ' A new (or copied) lot, still without a key, gets its own here; the save inserts or updates by it.
+        If H.Item("LotID").Equals("") Then H.Item("LotID") = JS_NewID()
         With JS_SVR
             .SqlCmdType = CommandType.StoredProcedure
             .SqlText = "CL_spItemLot_Save"
