@@ -531,21 +531,26 @@ Public Class CatalogTests
         Assert.Equal("Xuất thử", combo.GetColumnValue("IEModeName1"))
     End Sub
 
+    ' Two rules added in turn both save (the second Add moves to a new empty row with the first listed); the first's parts come back.
     <Fact>
-    Public Sub AutoCodeRule_SavesTheRuleWithItsPartsAndTheyComeBackOnReopen()
-        Exec("DELETE FROM CL_tblAutoDetail WHERE AutoID = 'T9W'")
-        Exec("DELETE FROM CL_tblAuto WHERE AutoID = 'T9W'")
+    Public Sub AutoCodeRule_SavesTwoRulesAddedInTurnAndTheirPartsComeBackOnReopen()
+        Exec("DELETE FROM CL_tblAutoDetail WHERE AutoID IN ('T9W', 'T9W2')")
+        Exec("DELETE FROM CL_tblAuto WHERE AutoID IN ('T9W', 'T9W2')")
         Dim screen = Session.Open("CLW1")
-        Session.Press(screen, "btnAdd")
-        Session.Enter(screen, "txtAutoID", "T9W")
-        Session.Enter(screen, "txtAutoName1", "Quy tắc thử")
-        Session.Enter(screen, "nudiGroup", 2)
-        Session.Enter(screen, "nudiChar", 6)
-        Session.Press(screen, "btnDetail")
-        Dim parts = Session.Find(Of GridView)(screen, "dgvViewDetail")
-        parts.SetRowCellValue(0, "AutoText", "VT")
-        parts.SetRowCellValue(1, "AutoType", 3)
-        Session.Press(screen, "btnSave")
+        Dim parts As GridView
+        For Each id In {"T9W", "T9W2"}
+            Session.Press(screen, "btnAdd")
+            Session.Enter(screen, "txtAutoID", id)
+            Session.Enter(screen, "txtAutoName1", "Quy tắc thử")
+            Session.Enter(screen, "nudiGroup", 2)
+            Session.Enter(screen, "nudiChar", 6)
+            Session.Press(screen, "btnDetail")
+            parts = Session.Find(Of GridView)(screen, "dgvViewDetail")
+            parts.SetRowCellValue(0, "AutoText", "VT")
+            parts.SetRowCellValue(1, "AutoType", 3)
+            Session.Press(screen, "btnSave")
+        Next
+        Assert.Equal({"T9W", "T9W2"}, Lines("SELECT AutoID FROM CL_tblAuto WHERE AutoID IN ('T9W', 'T9W2') ORDER BY AutoID"))
         screen = Session.Open("CLW1")
         Dim rules = Session.Find(Of GridView)(screen, "dgvViewList")
         rules.FocusedRowHandle = RowOf(rules, "AutoID", "T9W")

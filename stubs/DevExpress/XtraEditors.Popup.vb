@@ -711,10 +711,12 @@ Namespace DevExpress.XtraEditors
             AddHandler DataBindings.CollectionChanged, AddressOf Bindings_CollectionChanged
         End Sub
         ''' A binding on Text reads back the number its formatted text shows ("1,500,000.00"), group separators and all,
-        ''' as the framework's parse of a number takes it (Mono's converter refuses the separators).
+        ''' as the framework's parse of a number takes it (Mono's converter refuses the separators). One on Value shows a NULL
+        ''' field as empty, 0, as Value reads a null EditValue (Mono's binding can't turn DBNull into a Decimal).
         Private Sub Bindings_CollectionChanged(sender As Object, e As CollectionChangeEventArgs)
             Dim b = TryCast(e.Element, Binding)
             If e.Action = CollectionChangeAction.Add AndAlso b IsNot Nothing AndAlso b.PropertyName = "Text" Then AddHandler b.Parse, AddressOf Text_Parse
+            If e.Action = CollectionChangeAction.Add AndAlso b IsNot Nothing AndAlso b.PropertyName = "Value" Then b.NullValue = 0D
         End Sub
         Private Sub Text_Parse(sender As Object, e As ConvertEventArgs)
             Dim kind = Type.GetTypeCode(e.DesiredType), d As Decimal
