@@ -531,21 +531,26 @@ Public Class CatalogTests
         Assert.Equal("Xuất thử", combo.GetColumnValue("IEModeName1"))
     End Sub
 
+    ' Two rules added in turn both save (the second Add moves to a new empty row with the first listed); the first's parts come back.
     <Fact>
-    Public Sub AutoCodeRule_SavesTheRuleWithItsPartsAndTheyComeBackOnReopen()
-        Exec("DELETE FROM CL_tblAutoDetail WHERE AutoID = 'T9W'")
-        Exec("DELETE FROM CL_tblAuto WHERE AutoID = 'T9W'")
+    Public Sub AutoCodeRule_SavesTwoRulesAddedInTurnAndTheirPartsComeBackOnReopen()
+        Exec("DELETE FROM CL_tblAutoDetail WHERE AutoID IN ('T9W', 'T9W2')")
+        Exec("DELETE FROM CL_tblAuto WHERE AutoID IN ('T9W', 'T9W2')")
         Dim screen = Session.Open("CLW1")
-        Session.Press(screen, "btnAdd")
-        Session.Enter(screen, "txtAutoID", "T9W")
-        Session.Enter(screen, "txtAutoName1", "Quy tắc thử")
-        Session.Enter(screen, "nudiGroup", 2)
-        Session.Enter(screen, "nudiChar", 6)
-        Session.Press(screen, "btnDetail")
-        Dim parts = Session.Find(Of GridView)(screen, "dgvViewDetail")
-        parts.SetRowCellValue(0, "AutoText", "VT")
-        parts.SetRowCellValue(1, "AutoType", 3)
-        Session.Press(screen, "btnSave")
+        Dim parts As GridView
+        For Each id In {"T9W", "T9W2"}
+            Session.Press(screen, "btnAdd")
+            Session.Enter(screen, "txtAutoID", id)
+            Session.Enter(screen, "txtAutoName1", "Quy tắc thử")
+            Session.Enter(screen, "nudiGroup", 2)
+            Session.Enter(screen, "nudiChar", 6)
+            Session.Press(screen, "btnDetail")
+            parts = Session.Find(Of GridView)(screen, "dgvViewDetail")
+            parts.SetRowCellValue(0, "AutoText", "VT")
+            parts.SetRowCellValue(1, "AutoType", 3)
+            Session.Press(screen, "btnSave")
+        Next
+        Assert.Equal({"T9W", "T9W2"}, Lines("SELECT AutoID FROM CL_tblAuto WHERE AutoID IN ('T9W', 'T9W2') ORDER BY AutoID"))
         screen = Session.Open("CLW1")
         Dim rules = Session.Find(Of GridView)(screen, "dgvViewList")
         rules.FocusedRowHandle = RowOf(rules, "AutoID", "T9W")
@@ -555,6 +560,49 @@ Public Class CatalogTests
         Assert.Equal("VT", parts.GetRowCellValue(0, "AutoText"))
         Assert.Equal(3, CInt(parts.GetRowCellValue(1, "AutoType")))
         Assert.Contains(PrintOf(screen), Function(l) l.StartsWith("T9W Quy tắc thử"))
+    End Sub
+
+    ' A plan item of a machine category saves in the unit the category's output is measured in (that of the category's standard
+    ' plan item, MMC); in another unit the check refuses it with its own message.
+    <Fact>
+    Public Sub ItemPlan_SavesInItsCategorysUnitAndRefusesAnother()
+        Parents()
+        Exec("INSERT IGNORE INTO CL_tblItemUM (UMID, UMName1) VALUES ('T9U2', 'Kg')")
+        Exec("INSERT IGNORE INTO EM_tblCategory (MacCateID, MacCateName1) VALUES ('T9MC', 'Loại máy thử')")
+        Exec("INSERT IGNORE INTO CL_tblItemPlan (ItemPlanID, ItemPlanName1, UMID) VALUES ('T9IP1', 'Kế hoạch chuẩn', 'T9U')")
+        Exec("INSERT IGNORE INTO MM_tblCapacityCate (MacCateID, ItemPlanID, PlanHourStd, PlanMonDay) VALUES ('T9MC', 'T9IP1', 10, 26)")
+        Exec("DELETE FROM CL_tblItemPlan WHERE ItemPlanID = 'T9IP2'")
+        Using Session.Answer(DialogResult.Yes)
+            Dim screen = Session.Open("CLIP")
+            Session.Press(screen, "btnAdd")
+            Session.Enter(screen, "txtItemPlanID", "T9IP2")
+            Session.Enter(screen, "txtItemPlanName1", "Kế hoạch máy")
+            Session.Enter(screen, "cmbMacCateID", "T9MC")
+            Session.Enter(screen, "cmbUMID", "T9U2")
+            Session.Press(screen, "btnSave")
+            Assert.Equal("Anh/Chị chọn Đvt không khớp với Đvt đo năng suất của Phân loại máy.", JS_ErrorPro.GetError(Session.Find(Of Control)(screen, "cmbUMID")))
+            Session.Enter(screen, "cmbUMID", "T9U")
+            Session.Press(screen, "btnSave")
+        End Using
+        Assert.Equal({"T9MC T9U"}, Lines("SELECT CONCAT(MacCateID, ' ', UMID) FROM CL_tblItemPlan WHERE ItemPlanID = 'T9IP2'"))
+    End Sub
+
+    ' Two lots entered in turn on the lot list are two rows, each under its own key.
+    <Fact>
+    Public Sub ItemLot_KeepsTwoNewLotsApart()
+        Parents()
+        Exec("DELETE FROM CL_tblItemLot WHERE LotNo LIKE 'T9GL-%'")
+        Using Session.Answer(DialogResult.Yes)
+            Dim screen = Session.Open("CLIL")
+            For Each lot In {"T9GL-001", "T9GL-002"}
+                Session.Press(screen, "btnAdd")
+                For Each pair In {"cmbItemID=T9I0", "cmbObjMfdID=T9O0", "txtLotNo=" & lot}
+                    Session.Enter(screen, pair.Split("="c)(0), pair.Split("="c)(1))
+                Next
+                Session.Press(screen, "btnSave")
+            Next
+        End Using
+        Assert.Equal({"T9GL-001", "T9GL-002"}, Lines("SELECT LotNo FROM CL_tblItemLot WHERE LotNo LIKE 'T9GL-%' AND LotID <> '' ORDER BY LotNo"))
     End Sub
 
     Private Shared Function Lines(sql As String) As String()

@@ -305,20 +305,19 @@ Public Class SMTests
         Assert.Equal({Item & " 10"}, stock())
     End Sub
 
-    ' The return's note picker lists the customer's approved note; its line, ticked, comes into the return as the quantity left.
+    ' The return's note picker lists the customer's approved note; its line, ticked, comes into the return as the quantity left,
+    ' and the return saves it against the note.
     <Fact>
-    Public Sub Return_PickingANoteTakesItsLine()
+    Public Sub Return_PickingANoteTakesItsLineAndSavesIt()
         Clear()
         Dim note = Session.Find(Of Control)(EnterNote("SI"), "txtDocumentID").Text
         Exec("UPDATE GA_tblEntry SET iApp = 3 WHERE DocumentID = '" & note & "'")
-        NoteAccounts()
-        Dim screen = Session.Open("ST")
-        Session.Press(screen, "btnAdd")
-        For Each box In {"slkObjectID", "slkDebtObjID"}
-            Session.Enter(screen, box, Customer)
-        Next
+        Dim screen = NewNote("ST")
         PickFrom(Of Welvotro.SM.SM_frmReturnGSI)(screen, "txtSIID", "DocumentID", note)
         Assert.Equal(note & " " & Item & " 2", Session.Find(Of Control)(screen, "txtSIID").Text & " " & Cell(screen, "dgvItem", "ItemID") & " " & Cell(screen, "dgvItem", "QtyUM"))
+        Save(screen)
+        Assert.Equal({note & " 2"}, Rows("SELECT CONCAT(n.DocumentID, ' ', ROUND(d.QtyUM)) FROM SM_tblDeliveryItem d JOIN GA_tblEntry e ON e.MRowID = d.MRowID AND e.TransID = 'ST' " &
+                                        "JOIN SM_tblDeliverySub b ON b.RowID = d.RowID JOIN GA_tblEntry n ON n.MRowID = b.SIMRowID WHERE e.ObjectID = '" & Customer & "'"))
     End Sub
 
     ' A note saved on its screen posts its lines on its own debt document; deleted from the screen, it leaves neither behind.
@@ -401,9 +400,10 @@ Public Class SMTests
         Assert.Equal(Item & " 10", Cell(reopened, "dgvItem", "ItemID") & " " & Cell(reopened, "dgvItem", "QtyUM1"))
     End Sub
 
-    ' The invoice takes the lines of the sales note typed in, priced as on the note; saved, it comes back on reopen.
+    ' The invoice takes the lines of the sales note typed in, priced as on the note; saved, it comes back on reopen. Its VAT invoice
+    ' (InvVat) prints its number and its own line, at 0% VAT.
     <Fact>
-    Public Sub Invoice_SavesTheTypedNotesLinesAndItComesBackOnReopen()
+    Public Sub Invoice_SavesTheTypedNotesLinesAndPrintsThemOnItsVatInvoice()
         Clear()
         Stage("T7S11", Item, 4D, 100D)
         Dim note = SaveNote("T7S11", "")
@@ -417,10 +417,13 @@ Public Class SMTests
         Take(screen, "txtSIID", "T7SI-11")
         Session.Enter(screen, "cmbDebtAcctID", "131T7")
         Session.Enter(screen, "cmbVatAcctID", "3331T7")
+        Session.Enter(screen, "txtInvNo", "0000711")
         Save(screen)
         Dim reopened = Session.Open("SV")
         Pick(reopened, "Memo1", "T7 hóa đơn")
         Assert.Equal(Item & " 4 400", Cell(reopened, "dgvItem", "ItemID") & " " & Cell(reopened, "dgvItem", "QtyUM") & " " & Cell(reopened, "dgvItem", "OrglAmt"))
+        Print(reopened, "FRGAINV01")
+        Assert.Equal({"0000711 Hàng thử 400 0 400"}, Rows("SELECT CONCAT(InvNo, ' ', Remark1, ' ', ROUND(BaseAmtBefVat), ' ', ROUND(BaseAmtVat), ' ', ROUND(BaseAmtAftVat)) FROM `z" & JS_OutputName & "_GA_tmpInvoice1`"))
     End Sub
 
     ' Prints the reopened document as the template picked in the screen's print dialog, which the timer answers.
@@ -565,20 +568,21 @@ Public Class SMTests
         Assert.Equal(0, Proc("SM_spPriceRange_Set", "SessionID", "T7S6", "TransID", "SI", "SellDate", Today, "BranchID", JS_BranchID, "OrglID", "USD").Rows.Count)
     End Sub
 
-    ' The selling cost screen works out the receiver's commission on the period's notes once their sales reach the policy line's value.
+    ' The selling cost screen works out, on the policy picked there and its dates, the receiver's commission on the period's notes
+    ' once their sales reach the policy line's value.
     <Fact>
-    Public Sub ResultCom_CalcPaysTheCommissionOnceTheSalesReachTheValue()
+    Public Sub ResultCom_CalcOnThePickedPolicyPaysTheCommissionOnceTheSalesReachTheValue()
         Clear()
         Stage("T7S7", Item, 4D, 100D)
         SaveNote("T7S7", "")
         Exec("INSERT INTO SM_tblMatrixCom (MRowID, MatrixID, CalcID, Date1, Date2, Memo1, iApp) VALUES ('T7MC', 'T7C-2', 'C04', CURDATE(), CURDATE(), 'T7 hoa hồng', 3)")
         Exec("INSERT INTO SM_tblMatrixComItem (MRowID, ReceiverID, ItemID, SaleValue, SaleCom) VALUES ('T7MC', '" & Staff & "', '" & Item & "', 400, 5), ('T7MC', '" & Customer & "', '" & Item & "', 500, 5)")
-        Dim cost As New Welvotro.SM.SM_clsResultCom
-        cost.ListLoad(" WHERE (G.MRowID='none')")
-        Dim row = cost.ListAdd()
-        row("BranchID") = JS_BranchID : row("MComID") = "T7MC"
-        cost.ItemCalc()
-        Assert.Equal({Staff & " 400 20"}, cost.ItemData.Rows.Cast(Of DataRow).Select(Function(r) r("ReceiverID") & " " & CDec(r("SaleAmt")).ToString("0") & " " & CDec(r("ComAmt")).ToString("0")).ToArray())
+        Dim screen = Session.Open("SRC")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "cmbMatrixID", "T7C-2")
+        Tools(screen)
+        Session.Press(screen, "btnCalc")
+        Assert.Equal({Staff & " 400 20"}, Grid(screen, "dgvItem", "ReceiverID", "SaleAmt", "ComAmt"))
     End Sub
     ' The note's price button: of the policies that apply to the customer (those listing it or no one) the price from the largest
     ' quantity the line reaches; the policy listing another customer only is passed over.
