@@ -86,6 +86,7 @@ CREATE TABLE IM_tmpEntryItem (
     IdentityID VARCHAR(20)   NOT NULL DEFAULT '',
     RdRowID    VARCHAR(20)   NOT NULL DEFAULT '',
     ViewF3ID   VARCHAR(50)   NOT NULL DEFAULT '',
+    IsInput    BOOLEAN       NULL,
     iRow       INT           NOT NULL DEFAULT 0,
     IsDel      BOOLEAN       NOT NULL DEFAULT 0,
     PRIMARY KEY (SessionID, RowID)
@@ -139,6 +140,7 @@ END //
 
 -- Adds (iSave 2) or changes a document and puts the lines staged under SessionID in place of its old ones; returns MRowID,
 -- DocumentID, IsReturn. An empty number with IsAutoID gets the next one on FixedID. iSource: the source MM's clearing (MOC) names.
+-- Each line goes in or out as staged (IsInput); one staged without it by the kind (II in, else out).
 CREATE PROCEDURE IM_spInside_Save(IN MRowID VARCHAR(20), IN DocumentID VARCHAR(50), IN DocumentDate DATE, IN EntryTime DATETIME,
     IN Memo1 VARCHAR(250), IN Memo2 VARCHAR(250), IN ObjectID VARCHAR(50), IN BranchID VARCHAR(10), IN TransID VARCHAR(10),
     IN IEModeID VARCHAR(50), IN StageID VARCHAR(50), IN DebtID VARCHAR(50), IN SysID VARCHAR(20), IN iData TINYINT, IN iApp TINYINT,
@@ -177,7 +179,7 @@ BEGIN
         SELECT t.RowID, vID, t.SOMRowID, t.MPMRowID, t.MOMRowID, t.EOMRowID, t.IRSRowID, t.SODRowID, t.ItemID, t.ColorID, t.SizeID,
                t.AbcID, t.LotID, t.QtyUM1, t.QtyUM2, t.QtyUM3, t.CostAmt, t.StoreID, t.LocalID, t.IvmAcctID, t.OffAcctID, t.ProjID, t.JobID,
                t.CostID, t.MachineID, t.SpotID, t.Remark1, t.Remark2, t.IsFixed, t.IsImp, t.IsScale, t.IdentityID, t.RdRowID, t.ViewF3ID,
-               IFNULL(TransID, '') = 'II', t.iRow
+               IFNULL(t.IsInput, IFNULL(TransID, '') = 'II'), t.iRow
           FROM IM_tmpEntryItem t
          WHERE t.SessionID = SessionID AND t.IsDel = 0 AND t.ItemID <> '';
         DELETE t FROM IM_tmpEntryItem t WHERE t.SessionID = SessionID;
@@ -200,7 +202,7 @@ CREATE PROCEDURE IM_spInsideTmp_Save(IN SessionID VARCHAR(20), IN RowID VARCHAR(
     IN LocalID VARCHAR(50), IN IvmAcctID VARCHAR(50), IN OffAcctID VARCHAR(50), IN ProjID VARCHAR(50), IN JobID VARCHAR(50),
     IN CostID VARCHAR(50), IN MachineID VARCHAR(50), IN SpotID VARCHAR(50), IN Remark1 VARCHAR(250), IN Remark2 VARCHAR(250),
     IN IsFixed BOOLEAN, IN IsImp BOOLEAN, IN IsScale BOOLEAN, IN IdentityID VARCHAR(20), IN RdRowID VARCHAR(20), IN ViewF3ID VARCHAR(50),
-    IN iRow INT, IN RowState VARCHAR(10))
+    IN IsInput BOOLEAN, IN iRow INT, IN RowState VARCHAR(10))
 BEGIN
     IF IFNULL(RowState, '') = 'Deleted' THEN
         IF IFNULL(RowID, '') <> '' THEN
@@ -209,14 +211,14 @@ BEGIN
     ELSE
         REPLACE INTO IM_tmpEntryItem (SessionID, RowID, MRowID, SOMRowID, MPMRowID, MOMRowID, EOMRowID, IRSRowID, SODRowID, ItemID, ColorID,
                SizeID, AbcID, LotID, QtyUM1, QtyUM2, QtyUM3, CostAmt, StoreID, LocalID, IvmAcctID, OffAcctID, ProjID, JobID, CostID,
-               MachineID, SpotID, Remark1, Remark2, IsFixed, IsImp, IsScale, IdentityID, RdRowID, ViewF3ID, iRow)
+               MachineID, SpotID, Remark1, Remark2, IsFixed, IsImp, IsScale, IdentityID, RdRowID, ViewF3ID, IsInput, iRow)
         VALUES (SessionID, IF(IFNULL(RowID, '') = '', LEFT(REPLACE(UUID(), '-', ''), 20), RowID), IFNULL(MRowID, ''), IFNULL(SOMRowID, ''),
                IFNULL(MPMRowID, ''), IFNULL(MOMRowID, ''), IFNULL(EOMRowID, ''), IFNULL(IRSRowID, ''), IFNULL(SODRowID, ''), IFNULL(ItemID, ''),
                IFNULL(ColorID, ''), IFNULL(SizeID, ''), IFNULL(AbcID, ''), IFNULL(LotID, ''), IFNULL(QtyUM1, 0), IFNULL(QtyUM2, 0),
                IFNULL(QtyUM3, 0), IFNULL(CostAmt, 0), IFNULL(StoreID, ''), IFNULL(LocalID, ''), IFNULL(IvmAcctID, ''), IFNULL(OffAcctID, ''),
                IFNULL(ProjID, ''), IFNULL(JobID, ''), IFNULL(CostID, ''), IFNULL(MachineID, ''), IFNULL(SpotID, ''), IFNULL(Remark1, ''),
                IFNULL(Remark2, ''), IFNULL(IsFixed, 0), IFNULL(IsImp, 0), IFNULL(IsScale, 0), IFNULL(IdentityID, ''), IFNULL(RdRowID, ''),
-               IFNULL(ViewF3ID, ''), IFNULL(iRow, 0));
+               IFNULL(ViewF3ID, ''), IsInput, IFNULL(iRow, 0));
     END IF;
 END //
 
@@ -227,7 +229,7 @@ BEGIN
     SET @IM_arg = MRowID;
     SET @IM_sql = CONCAT('SELECT q.RowID, q.MRowID, q.SOMRowID, q.MPMRowID, q.MOMRowID, q.EOMRowID, q.IRSRowID, q.SODRowID, q.ItemID, q.ColorID, ',
         'q.SizeID, q.AbcID, q.LotID, q.QtyUM1, q.QtyUM2, q.QtyUM3, q.CostAmt, q.StoreID, q.LocalID, q.IvmAcctID, q.OffAcctID, q.ProjID, q.JobID, ',
-        'q.CostID, q.MachineID, q.SpotID, q.Remark1, q.Remark2, q.IsFixed, q.IsImp, q.IsScale, q.IdentityID, q.RdRowID, q.ViewF3ID, q.iRow, ',
+        'q.CostID, q.MachineID, q.SpotID, q.Remark1, q.Remark2, q.IsFixed, q.IsImp, q.IsScale, q.IdentityID, q.RdRowID, q.ViewF3ID, q.IsInput, q.iRow, ',
         'IFNULL(l.LotNo, '''') AS LotNo, IF(q.QtyUM1 = 0, 0, q.CostAmt / q.QtyUM1) AS CostUM1, IF(q.QtyUM2 = 0, 0, q.CostAmt / q.QtyUM2) AS CostUM2, ',
         'IFNULL(c.ItemName1, '''') AS ItemName1, IFNULL(c.UMID1, '''') AS UMID1, IFNULL(c.UMID2, '''') AS UMID2, IFNULL(c.UMID3, '''') AS UMID3, ',
         'IFNULL(c.Factor1, 1) AS Factor1, IFNULL(c.Factor3, 1) AS Factor3, c.iDecUM1, c.iDecUM2, c.iDecUM3, IFNULL(c.IsLotSeri, 0) AS IsLotSeri, ',

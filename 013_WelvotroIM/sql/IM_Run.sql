@@ -408,7 +408,7 @@ CREATE PROCEDURE IM_spInsideItem_Save1(IN SessionID VARCHAR(20), IN RowID VARCHA
 BEGIN
     CALL IM_spInsideTmp_Save(SessionID, RowID, '', SOMRowID, MPMRowID, MOMRowID, EOMRowID, IRSRowID, SODRowID, ItemID, ColorID, SizeID, AbcID,
          LotID, QtyUM1, QtyUM2, QtyUM3, CostAmt, StoreID, LocalID, IvmAcctID, OffAcctID, ProjID, JobID, CostID, MachineID, SpotID, Remark1,
-         Remark2, IsFixed, IsImp, 0, '', '', ViewF3ID, iRow, RowState);
+         Remark2, IsFixed, IsImp, 0, '', '', ViewF3ID, NULL, iRow, RowState);
 END //
 
 -- The vouchers from Date1 to Date2 for the Excel sheet (IsItem: one row a line, else a row a voucher), as z<OutputName>_IM_InsideExcel.

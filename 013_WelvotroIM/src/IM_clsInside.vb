@@ -356,6 +356,7 @@ Public Class IM_clsInside
             .SqlParaAdd("@IdentityID", SqlDbType.VarChar, 20, "IdentityID")
             .SqlParaAdd("@RdRowID", SqlDbType.VarChar, 20, "RdRowID")
             .SqlParaAdd("@ViewF3ID", SqlDbType.VarChar, 20, "ViewF3ID")
+            .SqlParaAdd("@IsInput", SqlDbType.Bit, 2, "IsInput")
             .SqlParaAdd("@iRow", SqlDbType.Int, 8, "iRow")
             Return .TableSave(ItemData)
         End With
@@ -367,6 +368,8 @@ Public Class IM_clsInside
         JS_Data.JS_FixNull(row)
         With row
             !IsImp = _IsImp
+            ' A typed line carries no direction: the save takes the voucher's kind.
+            !IsInput = DBNull.Value
             !Factor1 = 1
             !Factor3 = 1
             !iRow = ItemData.Rows.Count + 1
