@@ -19,6 +19,7 @@ ALTER TABLE IM_tmpAlterItem ADD AlloRatio DECIMAL(18,6) NOT NULL DEFAULT 1, ADD 
 
 CREATE TABLE IM_tblRecord (
     MRowID  VARCHAR(20) NOT NULL PRIMARY KEY,
+    DocumentID VARCHAR(50) NOT NULL DEFAULT '',
     StoreID VARCHAR(50) NOT NULL DEFAULT ''
 );
 CREATE TABLE IM_tblRecordItem (
@@ -411,7 +412,7 @@ BEGIN
            e.Memo2 = IFNULL(Memo2, ''), e.ObjectID = IFNULL(ObjectID, ''), e.BranchID = IFNULL(BranchID, ''), e.iData = IFNULL(iData, 1),
            e.iApp = IFNULL(iApp, 3)
      WHERE e.MRowID = vID;
-    REPLACE INTO IM_tblRecord (MRowID, StoreID) VALUES (vID, IFNULL(StoreID, ''));
+    REPLACE INTO IM_tblRecord (MRowID, DocumentID, StoreID) VALUES (vID, vDoc, IFNULL(StoreID, ''));
     IF EXISTS (SELECT 1 FROM IM_tmpRecordItem t WHERE t.SessionID = SessionID) THEN
         DELETE i FROM IM_tblRecordItem i
          WHERE i.MRowID = vID AND NOT EXISTS (SELECT 1 FROM IM_tmpRecordItem t WHERE t.SessionID = SessionID AND t.RowID = i.RowID AND t.IsDel = 0);
