@@ -258,7 +258,8 @@ END //
 CREATE PROCEDURE EM_spDocItem_Load(IN Kind VARCHAR(2), IN MRowID VARCHAR(20), IN IsTemp BOOLEAN)
 BEGIN
     SELECT i.ItemID, IFNULL(c.ItemName1, '') AS ItemName1, i.ColorID, i.SizeID, IFNULL(c.UMID1, '') AS UMID1, i.QtyUM1, i.StructureID,
-           IFNULL(t.ChildText1, '') AS StructureText, IFNULL(t.ModelID, '') AS ModelID, i.Remark1, i.Remark2, i.iRow
+           IFNULL(t.ChildText1, '') AS StructureText, IFNULL(t.ModelID, '') AS ModelID, i.Remark1, i.Remark2, i.iRow,
+           IFNULL(c.IsColor, 0) AS IsColor, IFNULL(c.IsSize, 0) AS IsSize
       FROM EM_tblDocItem i LEFT JOIN CL_tblItemList c ON c.ItemID = i.ItemID LEFT JOIN EM_tblStructure t ON t.ChildID = i.StructureID
      WHERE (IFNULL(IsTemp, 0) = 0 AND i.Kind = Kind AND i.MRowID = MRowID AND i.SessionID = '') OR (IFNULL(IsTemp, 0) = 1 AND i.SessionID = MRowID)
      ORDER BY i.iRow, i.RowID;
@@ -309,7 +310,8 @@ END //
 CREATE PROCEDURE EM_spOrderItem_EWL(IN WorkID VARCHAR(20))
 BEGIN
     SELECT i.ItemID, IFNULL(c.ItemName1, '') AS ItemName1, i.ColorID, i.SizeID, IFNULL(c.UMID1, '') AS UMID1, i.QtyUM1, i.StructureID,
-           IFNULL(t.ChildText1, '') AS StructureText, IFNULL(t.ModelID, '') AS ModelID, i.Remark AS Remark1, '' AS Remark2, 0 AS iRow
+           IFNULL(t.ChildText1, '') AS StructureText, IFNULL(t.ModelID, '') AS ModelID, i.Remark AS Remark1, '' AS Remark2, 0 AS iRow,
+           IFNULL(c.IsColor, 0) AS IsColor, IFNULL(c.IsSize, 0) AS IsSize
       FROM EM_tblWorkItem i LEFT JOIN CL_tblItemList c ON c.ItemID = i.ItemID LEFT JOIN EM_tblStructure t ON t.ChildID = i.StructureID
      WHERE i.WorkID = WorkID AND i.SessionID = '' ORDER BY i.RowID;
 END //
