@@ -280,7 +280,9 @@ END //
 
 CREATE PROCEDURE CL_spTruckList_Find(IN `Where` TEXT)
 BEGIN
-    SET @CL_sql = CONCAT('SELECT T.* FROM (SELECT t.* FROM CL_tblTruckList t) T ', CL_fnWhere(`Where`), ' ORDER BY T.TruckID');
+    SET @CL_sql = CONCAT('SELECT T.* FROM (SELECT t.*, IFNULL(o.ObjectName1, '''') AS ObjectName1, IFNULL(s.ObjectName1, '''') AS DevShipper ',
+                         'FROM CL_tblTruckList t LEFT JOIN CL_tblObjectList o ON o.ObjectID = t.ObjectID ',
+                         'LEFT JOIN CL_tblObjectList s ON s.ObjectID = t.ShipperID) T ', CL_fnWhere(`Where`), ' ORDER BY T.TruckID');
     PREPARE CL_stmt FROM @CL_sql;
     EXECUTE CL_stmt;
     DEALLOCATE PREPARE CL_stmt;
