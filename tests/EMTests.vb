@@ -316,6 +316,49 @@ Public Class EMTests
         Assert.Equal({"GSV1|Ổ bi|T9EM5", "GSV2|Trục chính|T9EM5"}, again.DetailData.Rows.Cast(Of DataRow).Select(Function(r) r("ServiceID") & "|" & r("StructureText") & "|" & r("ModelID")).ToArray())
     End Sub
 
+    ' A part typed on an order takes its item's colour and size rules; the order saves it at its machine position and reopens with it.
+    <Fact>
+    Public Sub Order_WithAPartLineSavesItAndReopensWithIt()
+        Exec("DELETE FROM EM_tblDocItem WHERE Kind = 'EO' AND MRowID IN (SELECT MRowID FROM EM_tblOrder WHERE StaffID = 'T9ES6')")
+        Exec("DELETE FROM EM_tblOrder WHERE StaffID = 'T9ES6'")
+        Exec("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, IsDepartment, IsEmployee) VALUES ('T9ED6', 'Tổ bảo trì 6', 1, 0), ('T9ES6', 'Thợ 6', 0, 1)")
+        Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1, UMID1, Factor1, iItem) VALUES ('T9EP', 'Vòng bi thử', 'CAI', 1, 3)")
+        Exec("INSERT IGNORE INTO EM_tblCategory (MacCateID, MacCateName1, IsMaint) VALUES ('T9EC', 'Máy bảo trì thử', 1)")
+        Exec("INSERT IGNORE INTO EM_tblModel (ModelID, ModelName1, MacCateID) VALUES ('T9EM6', 'Model 6', 'T9EC')")
+        Exec("INSERT IGNORE INTO EM_tblMachine (MachineID, MachineName1, ModelID) VALUES ('T9E6', 'Máy E6', 'T9EM6')")
+        Exec("INSERT IGNORE INTO EM_tblStructure (ChildID, ModelID, ChildText1, iRow) VALUES ('T9N61', 'T9EM6', 'Ổ bi 6', 1)")
+        JS_dtObject = Nothing : JS_dtItem = Nothing
+        Dim screen = Session.Open("EO")
+        Using Session.Answer(DialogResult.OK)
+            Session.Press(screen, "btnAdd")
+            Session.Enter(screen, "slkObjectID", "T9ED6")
+            Session.Enter(screen, "slkModelID", "T9EM6")
+            Session.Enter(screen, "txtWorkID", "T9W6")
+            Session.Enter(screen, "slkStaffID", "T9ES6")
+            Session.Enter(screen, "txtMemo1", "Lệnh thay vòng bi")
+            Dim order = ListOf(Of EM_clsOrder)(screen)
+            order.DetailNew()
+            order.MacNew()
+            Dim macs = Session.Find(Of JS_GridView)(screen, "dgvMac")
+            macs.SetRowCellValue(0, "MachineID", "T9E6")
+            macs.SetRowCellValue(0, "WorkDate", Session.Find(Of JS_DateEdit)(screen, "cldOrderDate").DateTime)
+            Dim parts = Session.Find(Of JS_GridView)(screen, "dgvItem")
+            GetType(DevExpress.XtraGrid.Views.Base.BaseView).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(parts, {EventArgs.Empty})
+            parts.SetRowCellValue(0, "ItemID", "T9EP")
+            parts.SetRowCellValue(0, "QtyUM1", 2D)
+            ' Its position as the structure picker writes it.
+            Dim part = parts.GetDataRow(0)
+            part("StructureID") = "T9N61" : part("StructureText") = "Ổ bi 6" : part("ModelID") = "T9EM6"
+            Session.Press(screen, "btnSave")
+        End Using
+        Assert.Equal("T9EP|T9N61|2", Value("SELECT CONCAT(i.ItemID, '|', i.StructureID, '|', CAST(i.QtyUM1 AS SIGNED)) FROM EM_tblDocItem i " &
+                                           "JOIN EM_tblOrder o ON o.MRowID = i.MRowID WHERE i.Kind = 'EO' AND o.StaffID = 'T9ES6'"))
+        Dim again = ListOf(Of EM_clsOrder)(Session.Open("EO"))
+        again.ListBind.Position = again.ListData.Rows.IndexOf(again.ListData.Rows.Cast(Of DataRow).Single(Function(r) CStr(r("StaffID")) = "T9ES6"))
+        again.ItemLoad()
+        Assert.Equal({"T9EP|Vòng bi thử|False"}, again.ItemData.Rows.Cast(Of DataRow).Select(Function(r) r("ItemID") & "|" & r("ItemName1") & "|" & CBool(r("IsColor"))).ToArray())
+    End Sub
+
     <Fact>
     Public Sub Order_RenumberedFromItsScreenTakesTheNextNumber()
         Dim code As New Welvotro.AP.AD_clsTransCode With {.TransID = "EO", .EntryDate = Today, .DataID = 1, .BranchID = JS_BranchID}

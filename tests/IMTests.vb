@@ -75,6 +75,19 @@ Public Class IMTests
         Return doc
     End Function
 
+    ' A count (IST) of store S1 numbered number (empty: the next number) that found qty of the item, saved as IM's count screen saves it.
+    Private Shared Function Record(qty As Decimal, Optional number As String = "") As IM_clsRecord
+        Dim rec As New IM_clsRecord With {.iSave = 2, .SessionID = JS_Funs.JS_NewID}
+        rec.ListLoad(" WHERE (1=0)")
+        Dim head = rec.ListAdd()
+        head("StoreID") = S1 : head("DocumentID") = number
+        rec.ItemLoad(True)
+        Dim line = rec.ItemNew()
+        line("ItemID") = Item : line("StoreID") = S1 : line("QtyUM1") = qty
+        Assert.True(rec.ItemSave() AndAlso rec.ListSave())
+        Return rec
+    End Function
+
     ' The rows that report procedure name gives for the values (in the order of its parameters), as "column column ..." of cols.
     Private Shared Function Report(name As String, cols As String(), ParamArray values As Object()) As String()
         With JS_SVR
@@ -218,13 +231,7 @@ Public Class IMTests
     Public Sub Count_GivesTheLinesThatBringTheBooksToWhatWasCounted()
         Clear()
         Stock("II", S1, 10D, 1000D, Today.AddDays(-1))
-        Dim rec As New IM_clsRecord With {.iSave = 2, .SessionID = JS_Funs.JS_NewID}
-        rec.ListLoad(" WHERE (1=0)")
-        rec.ListAdd()("StoreID") = S1
-        rec.ItemLoad(True)
-        Dim line = rec.ItemNew()
-        line("ItemID") = Item : line("StoreID") = S1 : line("QtyUM1") = 7D
-        Assert.True(rec.ItemSave() AndAlso rec.ListSave())
+        Record(7D)
         With JS_SVR
             .SqlCmdType = CommandType.StoredProcedure
             .SqlText = "IM_spInsideItem_IST"
@@ -666,13 +673,7 @@ Public Class IMTests
                 Exec("INSERT INTO IM_tblSafetyStock (MRowID, MenuID, Date1, Date2) VALUES ('T9MSL', 'IML', CURDATE() - INTERVAL 1 YEAR, CURDATE() + INTERVAL 1 YEAR)")
                 Exec("INSERT INTO IM_tblSafetyStockItem (MRowID, ItemID, MinQty, MaxQty) VALUES ('T9MSL', '" & Item & "', 12, 15)")
             Case "IM27", "IM28"
-                Dim rec As New IM_clsRecord With {.iSave = 2, .SessionID = JS_Funs.JS_NewID}
-                rec.ListLoad(" WHERE (1=0)")
-                rec.ListAdd()("StoreID") = S1
-                rec.ItemLoad(True)
-                Dim line = rec.ItemNew()
-                line("ItemID") = Item : line("StoreID") = S1 : line("QtyUM1") = 7D
-                Assert.True(rec.ItemSave() AndAlso rec.ListSave())
+                Record(7D)
             Case "IM91", "IM92", "IM94"
                 Exec("DELETE FROM IM_tblConfirmItem WHERE MRowID = 'T9MCF'") : Exec("DELETE FROM IM_tblConfirm WHERE MRowID = 'T9MCF'")
                 Exec("INSERT INTO IM_tblConfirm (MRowID, EntryID, EntryDate, TransID, StoreID) VALUES ('T9MCF', 'T9MCF', CURDATE(), 'ID', '" & S1 & "')")
@@ -725,12 +726,7 @@ Public Class IMTests
                 Assert.True(rs.ItemSave() AndAlso rs.ListSave())
                 doc = CStr(rs.ListPosition()("MRowID"))
             Case "IST"
-                Dim rec As New IM_clsRecord With {.iSave = 2, .SessionID = JS_Funs.JS_NewID}
-                rec.ListLoad(" WHERE (1=0)") : rec.ListAdd()("StoreID") = S1 : rec.ItemLoad(True)
-                Dim line = rec.ItemNew()
-                line("ItemID") = Item : line("StoreID") = S1 : line("QtyUM1") = 7D
-                Assert.True(rec.ItemSave() AndAlso rec.ListSave())
-                doc = CStr(rec.ListPosition()("MRowID"))
+                doc = CStr(Record(7D).ListPosition()("MRowID"))
             Case "ID", "IU"
                 Exec("DELETE FROM IM_tblConfirmItem WHERE MRowID = 'T9MCF'") : Exec("DELETE FROM IM_tblConfirm WHERE MRowID = 'T9MCF'")
                 Exec("INSERT INTO IM_tblConfirm (MRowID, EntryID, EntryDate, TransID, TransIV, StoreID, BranchID) VALUES ('T9MCF', '" & number & "', CURDATE(), '" & code & "', 'IE', '" & S1 & "', '" & JS_BranchID & "')")
@@ -937,5 +933,113 @@ Public Class IMTests
         Exec("UPDATE GA_tblEntry SET DocumentID = '" & first & "' WHERE MRowID = '" & CStr(Stock("IE", S1, 1D, 100D, Today).ListPosition()("MRowID")) & "'")
         Dim fixedPart = first.Length - first.Reverse().TakeWhile(Function(c) Char.IsDigit(c)).Count()
         Assert.Equal(first.Substring(0, fixedPart) & (CLng(first.Substring(fixedPart)) + 1).ToString(New String("0"c, first.Length - fixedPart)), number())
+    End Sub
+
+    ' IE's count picker (IM_frmInsideIST) brings in what the count found above the books as a line in, and the issue saves it so.
+    <Fact>
+    Public Sub CountPicker_OfAnIssue_SavesTheSurplusAsALineIn()
+        Clear()
+        Exec("INSERT IGNORE INTO CL_tblItemIEMode (IEModeID, IEModeName1, iIEMode, TransID, OffAcctID) VALUES ('T9MIE', 'Xuất thử', 2, 'IE', '" & Acct & "')")
+        Stock("II", S1, 10D, 1000D, Today.AddDays(-1))
+        Record(15D)
+        Dim screen = Session.Open("IE")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "slkIEmodeID", "T9MIE")
+        Session.Enter(screen, "slkObjectID", "T9MO")
+        Session.Enter(screen, "txtMemo1", "Kiểm kê thừa thử")
+        ' Ctrl+U opens the tools, the count's button among them.
+        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(screen, {New KeyEventArgs(Keys.Control Or Keys.U)})
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   For Each f In Application.OpenForms.OfType(Of IM_frmInsideIST).Where(Function(g) g.Modal).ToArray()
+                                       timer.Stop()
+                                       Session.Enter(f, "cmbStoreID", S1)
+                                       Session.Press(Session.Find(Of Control)(f, "JS_PrintBar1"), "btnPrint")
+                                   Next
+                               End Sub
+        timer.Start()
+        Session.Press(screen, "btnIST")
+        timer.Dispose()
+        Using Session.Answer(DialogResult.Cancel)
+            Session.Press(screen, "btnSave")
+        End Using
+        Assert.Equal(1, CType(screen, JS_Form).iStatus)
+        Assert.Equal(15D, Bal(S1))
+    End Sub
+
+    ' IST's save refuses a number that another count already has.
+    <Fact>
+    Public Sub Count_EnteredOnItsScreen_RefusesTheNumberOfAnotherCount()
+        Clear()
+        Record(7D, "T9MKK")
+        Call New Welvotro.CL.CL_slkItemList().DataLoad()
+        Dim screen = Session.Open("IST")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "cmbStoreID", S1)
+        Session.Enter(screen, "txtMemo1", "Kiểm kê trùng số")
+        Session.Enter(screen, "txtDocumentID", "T9MKK")
+        GetType(DevExpress.XtraGrid.Views.Base.BaseView).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Session.Find(Of GridView)(screen, "dgvItem"), {EventArgs.Empty})
+        Using Session.Answer(DialogResult.Cancel)
+            Session.Press(screen, "btnSave")
+        End Using
+        Assert.Equal(2, CType(screen, JS_Form).iStatus)
+        Assert.Single(Rows("SELECT MRowID FROM GA_tblEntry WHERE TransID = 'IST' AND DocumentID = 'T9MKK'"))
+    End Sub
+
+    ' IS's equipment-order picker (source EO) brings in the part lines of the orders chosen, each with its order, and IS saves them.
+    <Fact>
+    Public Sub EquipmentOrderPicker_OfAnIssueRequisition_BringsInThePartsOfTheOrder()
+        Clear()
+        Exec("INSERT IGNORE INTO CL_tblItemIEMode (IEModeID, IEModeName1, iIEMode, TransID) VALUES ('T9MIS', 'Xuất theo yêu cầu thử', 2, 'IE')")
+        Exec("DELETE FROM EM_tblDocItem WHERE MRowID = 'T9MEO'") : Exec("DELETE FROM EM_tblOrder WHERE MRowID = 'T9MEO'")
+        Exec("INSERT INTO EM_tblOrder (MRowID, OrderID, OrderDate, DepartID, BranchID, TransID) VALUES ('T9MEO', 'T9MEO', CURDATE(), 'T9MO', '" & JS_BranchID & "', 'EO')")
+        Exec("INSERT INTO EM_tblDocItem (Kind, MRowID, ItemID, QtyUM1) VALUES ('EO', 'T9MEO', '" & Item & "', 2)")
+        Dim screen = Session.Open("IS")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "slkObjectID", "T9MO")
+        Session.Enter(screen, "slkAssignTo", JS_LoginID)
+        Session.Enter(screen, "cmbTransRQ", "EO")
+        Session.Enter(screen, "slkIEmodeID", "T9MIS")
+        Session.Enter(screen, "txtMemo1", "Vật tư cho lệnh bảo trì")
+        Pick(screen, "txtEOID", "T9MEO")
+        Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
+        Assert.Equal({Item & " 2 T9MEO"}, Enumerable.Range(0, lines.RowCount).Select(Function(i) lines.GetRowCellValue(i, "ItemID") & " " & CDec(lines.GetRowCellValue(i, "QtyUM1")).ToString("0.##") & " " & CStr(lines.GetDataRow(i)("EOMRowID"))))
+        lines.SetRowCellValue(0, "StoreID", S1)
+        Using Session.Answer(DialogResult.Cancel)
+            Session.Press(screen, "btnSave")
+        End Using
+        Assert.Equal({"T9MEO 2"}, Rows("SELECT CONCAT(EOMRowID, ' ', CAST(QtyUM1 AS SIGNED)) FROM IM_tblRequireItem WHERE ItemID = '" & Item & "'"))
+    End Sub
+
+    ' IS with a truck: the truck brings in its owner, and the requisition saved reopens with its truck and its lines.
+    <Fact>
+    Public Sub Requisition_WithATruck_ShowsItsOwnerAndReopensWithItsLines()
+        Clear()
+        Exec("INSERT IGNORE INTO CL_tblItemIEMode (IEModeID, IEModeName1, iIEMode, TransID) VALUES ('T9MIS', 'Xuất theo yêu cầu thử', 2, 'IE')")
+        Exec("REPLACE INTO CL_tblTruckList (TruckID, TruckName1, ObjectID, Driver) VALUES ('T9MTR', 'Xe thử', 'T9MO', 'Tài xế thử')")
+        Dim screen = Session.Open("IS")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "slkObjectID", "T9MO")
+        Session.Enter(screen, "slkAssignTo", JS_LoginID)
+        Session.Enter(screen, "slkTransIV", "IE")
+        Session.Enter(screen, "slkIEmodeID", "T9MIS")
+        Session.Enter(screen, "txtMemo1", "Yêu cầu có xe thử")
+        Session.Enter(screen, "slkDevTruckID", "T9MTR")
+        Assert.Equal("Đối tượng thử", Session.Find(Of Control)(screen, "txtTruckOwner").Text)
+        Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
+        GetType(DevExpress.XtraGrid.Views.Base.BaseView).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lines, {EventArgs.Empty})
+        lines.SetRowCellValue(0, "ItemID", Item)
+        lines.SetRowCellValue(0, "StoreID", S1)
+        lines.SetRowCellValue(0, "QtyUM1", 4D)
+        Using Session.Answer(DialogResult.Cancel)
+            Session.Press(screen, "btnSave")
+        End Using
+        Assert.Equal(1, CType(screen, JS_Form).iStatus)
+        screen = Session.Open("IS")
+        Dim list = Session.Find(Of GridView)(screen, "dgvList")
+        list.FocusedRowHandle = Array.IndexOf(Listed(screen, "Memo1"), "Yêu cầu có xe thử")
+        Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabList").SelectedTabPage = Session.Find(Of DevExpress.XtraTab.XtraTabPage)(screen, "pageDoc")
+        lines = Session.Find(Of GridView)(screen, "dgvItem")
+        Assert.Equal({"T9MTR", Item & " 4"}, {Session.Find(Of Control)(screen, "slkDevTruckID").Text, lines.GetRowCellValue(0, "ItemID") & " " & CDec(lines.GetRowCellValue(0, "QtyUM1")).ToString("0.##")})
     End Sub
 End Class
