@@ -592,7 +592,7 @@ END //
 CREATE PROCEDURE IM_spConfirmItem_Out(IN `From` TEXT, IN Arg VARCHAR(50))
 BEGIN
     SET @IM_arg = Arg;
-    SET @IM_sql = CONCAT('SELECT q.RowID, q.IVmRowID, q.IVDRowID, q.IVDRowID AS dRowID, q.ViewI3ID, q.AbcID, q.LotID, q.QtyUM1, q.QtyUM2, q.QtyUM3, ',
+    SET @IM_sql = CONCAT('SELECT q.RowID, q.IVmRowID, q.IVmRowID AS MRowID, q.IVDRowID, q.IVDRowID AS dRowID, q.ViewI3ID, q.AbcID, q.LotID, q.QtyUM1, q.QtyUM2, q.QtyUM3, ',
         'q.CostUM1, q.CostUM2, q.CostAmt, q.StoreID, q.LocalID, q.IvmAcctID, q.Remark1, q.Remark2, q.IsFixed, q.iRow, IFNULL(e.DocumentID, '''') AS DocumentID, ',
         'IFNULL(i.ItemID, '''') AS ItemID, IFNULL(i.ColorID, '''') AS ColorID, IFNULL(i.SizeID, '''') AS SizeID, IFNULL(i.QtyUM1, 0) AS QtyIV1, ',
         'IFNULL(c.ItemName1, '''') AS ItemName1, IFNULL(c.UMID1, '''') AS UMID1, IFNULL(c.UMID2, '''') AS UMID2, IFNULL(c.UMID3, '''') AS UMID3, ',
@@ -614,8 +614,8 @@ BEGIN
     END IF;
 END //
 
--- The lines of the vouchers of TransIV picked under SessionID (CZ_tblSelectedList; IsLoad: the lines ticked in CZ_tblItemList), less
--- what other confirmations took, as confirmation lines.
+-- The lines of the vouchers of TransIV of BranchID (IsLoad: the lines ticked under SessionID in CZ_tblItemList), less what other
+-- confirmations took, as confirmation lines.
 CREATE PROCEDURE IM_spConfirmItem_Get(IN SessionID VARCHAR(20), IN TransID VARCHAR(10), IN TransIV VARCHAR(10), IN BranchID VARCHAR(10),
     IN StoreID VARCHAR(50), IN IsLoad BOOLEAN)
 BEGIN
@@ -630,7 +630,8 @@ BEGIN
       LEFT JOIN CZ_tblItemList k ON k.SessionID = SessionID AND k.dRowID = i.RowID
      WHERE (IFNULL(StoreID, '') = '' OR i.StoreID = StoreID)
        AND ((IFNULL(IsLoad, 0) AND k.dRowID IS NOT NULL)
-        OR (NOT IFNULL(IsLoad, 0) AND EXISTS (SELECT 1 FROM CZ_tblSelectedList s WHERE s.SessionID = SessionID AND s.MRowID = i.MRowID)));
+        OR (NOT IFNULL(IsLoad, 0) AND EXISTS (SELECT 1 FROM GA_tblEntry e WHERE e.MRowID = i.MRowID AND e.TransID = TransIV
+                                                 AND (IFNULL(BranchID, '') = '' OR e.BranchID = BranchID))));
     CALL IM_spConfirmItem_Out('FROM IM_ttCfm q WHERE q.QtyUM1 > 0 OR ? = ''x''', '');
     DROP TEMPORARY TABLE IF EXISTS IM_ttCfm;
 END //

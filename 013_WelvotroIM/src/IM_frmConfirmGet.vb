@@ -61,6 +61,9 @@ Public Class IM_frmConfirmGet
                 mNewRow = .DataAdd
                 With mNewRow
                     .Item("dRowID") = mRow("dRowID")
+                    .Item("QtyUM1") = mRow("QtyUM1")
+                    .Item("QtyUM2") = mRow("QtyUM2")
+                    .Item("QtyUM3") = mRow("QtyUM3")
                 End With
                 ' Overwritten for every row, so the DocumentID of the last selected row is the one
                 ' left for the calling screen.
