@@ -153,13 +153,15 @@ BEGIN
     DROP TEMPORARY TABLE IF EXISTS IM_ttLines;
 END //
 
--- Issue lines that clear stock with no quantity left but value (IsNoneAmt: with value left but no quantity only).
+-- Issue lines that bring each balance to 0: its quantity and value (IsNoneAmt: its quantity only, the lines carrying no value).
 CREATE PROCEDURE IM_spInsideItem_Izb(IN StoreID VARCHAR(50), IN Date2 DATETIME, IN iData TINYINT, IN IsNoneAmt BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
     CALL IM_spViewBal(StoreID, Date2, iData);
     DROP TEMPORARY TABLE IF EXISTS IM_ttLines;
     CREATE TEMPORARY TABLE IM_ttLines AS
-    SELECT b.*, '' AS IdentityID, FALSE AS IsInput FROM IM_ttBal b WHERE b.QtyUM1 = 0 AND b.CostAmt <> 0;
+    SELECT b.ItemID, b.ColorID, b.SizeID, b.AbcID, b.LotID, b.StoreID, b.IvmAcctID, b.QtyUM1, b.QtyUM2, b.QtyUM3,
+           IF(IFNULL(IsNoneAmt, 0), 0, b.CostAmt) AS CostAmt, '' AS IdentityID, FALSE AS IsInput
+      FROM IM_ttBal b WHERE b.QtyUM1 <> 0 OR (NOT IFNULL(IsNoneAmt, 0) AND b.CostAmt <> 0);
     CALL IM_spViewBal_Out();
 END //
 
