@@ -216,7 +216,7 @@ BEGIN
 END //
 
 -- Revaluation of the stock of BranchID (store StoreID, or every store) at Date2 to the costs of the latest approved cost sheet
--- (IM_tblEvalute, period of Date2 or before): CostAmt the change of value, + up, - down; items not on the sheet stay.
+-- (IM_tblEvalute, period of Date2 or before): CostAmt what the issue takes out, the book value less the new; items not on the sheet stay.
 CREATE PROCEDURE IM_spEvaluteCalc_EV(IN BranchID VARCHAR(10), IN StoreID VARCHAR(50), IN Date2 DATE, IN iData TINYINT, IN IsOnlyEV BOOLEAN,
     IN OutputName VARCHAR(100))
 BEGIN
@@ -225,9 +225,11 @@ BEGIN
                                        ORDER BY v.PeriodID DESC LIMIT 1);
     CALL IM_spViewBal(StoreID, Date2, iData);
     SELECT LEFT(REPLACE(UUID(), '-', ''), 20) AS RowID, '' AS MRowID, b.ItemID, IFNULL(c.ItemName1, '') AS ItemName1, b.ColorID, b.SizeID,
-           b.LotID, b.StoreID, b.IvmAcctID, IFNULL(c.UMID1, '') AS UMID1, b.QtyUM1, b.CostAmt AS CostOld, IFNULL(v.CostUM1, 0) AS CostUM1,
-           ROUND(b.QtyUM1 * IFNULL(v.CostUM1, 0), 2) AS CostNew, ROUND(b.QtyUM1 * IFNULL(v.CostUM1, 0), 2) - b.CostAmt AS CostAmt,
-           '' AS OffAcctID, '' AS ProjID, '' AS JobID, '' AS CostID
+           b.LotID, b.StoreID, b.IvmAcctID, IFNULL(c.UMID1, '') AS UMID1, IFNULL(c.UMID2, '') AS UMID2, IFNULL(c.UMID3, '') AS UMID3,
+           IFNULL(c.Factor1, 1) AS Factor1, b.QtyUM1, b.CostAmt AS CostOld, IFNULL(v.CostUM1, 0) AS CostUM1,
+           ROUND(b.QtyUM1 * IFNULL(v.CostUM1, 0), 2) AS CostNew, b.CostAmt - ROUND(b.QtyUM1 * IFNULL(v.CostUM1, 0), 2) AS CostAmt,
+           '' AS OffAcctID, '' AS ProjID, '' AS JobID, '' AS CostID, b.AbcID, '' AS SOMRowID, '' AS MPMRowID, '' AS MOMRowID, '' AS SODRowID,
+           '' AS LocalID, '' AS IdentityID, '' AS Remark1, '' AS Remark2, '' AS ViewF3ID
       FROM IM_ttBal b LEFT JOIN CL_tblItemList c ON c.ItemID = b.ItemID
       LEFT JOIN IM_tblEvaluteItem v ON v.MRowID = vEV AND v.SessionID = '' AND v.ItemID = b.ItemID AND v.ColorID = b.ColorID AND v.SizeID = b.SizeID
      WHERE b.QtyUM1 <> 0 AND ROUND(b.QtyUM1 * IFNULL(v.CostUM1, 0), 2) <> b.CostAmt AND v.ItemID IS NOT NULL
