@@ -34,10 +34,10 @@ Public Class IMTests
         Exec("INSERT IGNORE INTO CL_tblStoreList (StoreID, StoreName1) VALUES ('" & S1 & "', 'Kho một'), ('" & S2 & "', 'Kho hai')")
         Exec("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, IsCustomer) VALUES ('T9MO', 'Đối tượng thử', 1)")
         Exec("INSERT IGNORE INTO CL_tblItemIEMode (IEModeID, IEModeName1, iIEMode, TransID) VALUES ('T9MIT', 'Chuyển thử', 3, 'IT'), ('T9MIN', 'Nhận thử', 3, 'IN')")
-        For Each t In {"IM_tblEntry", "IM_tblMove", "IM_tblAlter", "IM_tblRequire", "IM_tblRecord", "IM_tblMaster", "GA_tblEntry"}
+        For Each t In {"IM_tblEntry", "IM_tblMove", "IM_tblAlter", "IM_tblRequire", "IM_tblRecord", "IM_tblMaster", "IM_tblEvalute", "GA_tblEntry"}
             Exec("DELETE FROM " & t & " WHERE MRowID IN (SELECT MRowID FROM IM_tblEntryItem WHERE ItemID IN ('" & Item & "', '" & Item2 & "') UNION " &
                  "SELECT MRowID FROM IM_tblRequireItem WHERE ItemID = '" & Item & "' UNION SELECT MRowID FROM IM_tblRecordItem WHERE ItemID = '" & Item & "' UNION " &
-                 "SELECT MRowID FROM IM_tblMasterItem WHERE ItemID = '" & Item & "')")
+                 "SELECT MRowID FROM IM_tblMasterItem WHERE ItemID = '" & Item & "' UNION SELECT MRowID FROM IM_tblEvaluteItem WHERE ItemID = '" & Item & "')")
         Next
         Exec("DELETE FROM SM_tblOrder WHERE MRowID = 'T9MSO'") : Exec("DELETE FROM PM_tblOrder WHERE MRowID = 'T9MPO'")
         Exec("DELETE FROM IM_tblEntryItem WHERE ItemID = '" & Item2 & "'")
@@ -89,17 +89,19 @@ Public Class IMTests
     End Function
 
     ' Presses the button of box (or the button box) on screen and, in the picker it opens, ticks every document listed (or only the
-    ' document numbered only) and every line of them and takes them (button: the box's button that opens it).
+    ' document numbered only; IU/ID's picker lists lines alone) and every line of them and takes them (button: the box's button that opens it).
     Private Shared Sub Pick(screen As Form, box As String, Optional only As String = Nothing, Optional button As Integer = 0)
         Dim timer As New Timer With {.Interval = 100}
         AddHandler timer.Tick, Sub()
                                    For Each f In Application.OpenForms.OfType(Of JS_Form).Where(Function(g) g.Modal).ToArray()
                                        timer.Stop()
-                                       Dim list = Session.Find(Of GridView)(f, "dgvList")
-                                       For i = 0 To list.RowCount - 1
-                                           If only Is Nothing OrElse only.Equals(list.GetRowCellValue(i, "DocumentID")) Then list.SelectRow(i)
-                                       Next
-                                       Session.Press(f, "btnGrid")
+                                       If TypeOf f IsNot IM_frmConfirmGet Then
+                                           Dim list = Session.Find(Of GridView)(f, "dgvList")
+                                           For i = 0 To list.RowCount - 1
+                                               If only Is Nothing OrElse only.Equals(list.GetRowCellValue(i, "DocumentID")) Then list.SelectRow(i)
+                                           Next
+                                           Session.Press(f, "btnGrid")
+                                       End If
                                        Dim lines = Session.Find(Of JS_GridBand)(f, "dgbItem")
                                        For i = 0 To lines.RowCount - 1
                                            lines.CheckSelection.SelectRow(i, True)
@@ -116,6 +118,27 @@ Public Class IMTests
 
     Private Shared Function Bal(store As String) As Decimal
         Return CDec(Rows("SELECT IM_fnQtyBal('" & Item & "', '', '', '" & store & "', '', 1)")(0))
+    End Function
+
+    ' Opens IMZB or IMZE (code), enters an issue reason whose offsetting account their lines offer (6...), store S1 and the object,
+    ' loads the lines and saves them.
+    Private Shared Sub IssueRun(code As String)
+        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('632T9M', 'Giá vốn thử', 0)")
+        Exec("INSERT IGNORE INTO CL_tblItemIEMode (IEModeID, IEModeName1, iIEMode, TransID, OffAcctID) VALUES ('T9MIE', 'Xuất thử', 2, 'IE', '632T9M')")
+        JS_dtAcct = Nothing
+        Dim screen = Session.Open(code)
+        Session.Enter(screen, "cmbIEModeID", "T9MIE")
+        Session.Enter(screen, "cmbStoreID", S1)
+        Session.Enter(screen, "slkObjectID", "T9MO")
+        Session.Press(screen, "btnAdd")
+        Using Session.Answer(DialogResult.Cancel)
+            Session.Press(screen, "btnSave")
+        End Using
+    End Sub
+
+    ' The query of the value of the item that store holds.
+    Private Shared Function Value(store As String) As String
+        Return "SELECT CAST(SUM(IF(IsInput, 1, -1) * CostAmt) AS SIGNED) FROM IM_tblEntryItem WHERE ItemID = '" & Item & "' AND StoreID = '" & store & "'"
     End Function
 
     <Fact>
@@ -937,5 +960,60 @@ Public Class IMTests
         Exec("UPDATE GA_tblEntry SET DocumentID = '" & first & "' WHERE MRowID = '" & CStr(Stock("IE", S1, 1D, 100D, Today).ListPosition()("MRowID")) & "'")
         Dim fixedPart = first.Length - first.Reverse().TakeWhile(Function(c) Char.IsDigit(c)).Count()
         Assert.Equal(first.Substring(0, fixedPart) & (CLng(first.Substring(fixedPart)) + 1).ToString(New String("0"c, first.Length - fixedPart)), number())
+    End Sub
+
+    ' IU's picker lists the lines of the receipts (II) of its branch and store left to confirm, and IU confirms the line ticked.
+    <Fact>
+    Public Sub ReceiptConfirmation_ItsPickerBringsTheReceiptLinesAndSaves()
+        Clear()
+        Exec("UPDATE CL_tblStoreList SET IsConfirm = 1 WHERE StoreID = '" & S1 & "'")
+        Dim receipt = CStr(Stock("II", S1, 10D, 1000D, Today).ListPosition()("MRowID"))
+        Dim screen = Session.Open("IU")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "cmbTransIV", "II")
+        Session.Enter(screen, "cmbStoreID", S1)
+        Session.Enter(screen, "slkObjectID", "T9MO")
+        Session.Enter(screen, "txtMemo1", "Xác nhận nhập thử")
+        Session.Enter(screen, "txtEntryID", "T9MU" & Now.Ticks Mod 100000)
+        Pick(screen, "txtIVID")
+        Using Session.Answer(DialogResult.Cancel)
+            Session.Press(screen, "btnSave")
+        End Using
+        Assert.Equal(1, CType(screen, JS_Form).iStatus)
+        Assert.Equal({"10"}, Rows("SELECT CAST(QtyUM1 AS SIGNED) FROM IM_tblConfirmItem WHERE IVmRowID = '" & receipt & "'"))
+    End Sub
+
+    ' IMZE revalues the stock to the cost of the latest cost sheet: its issue takes the difference so the store holds the new value.
+    <Fact>
+    Public Sub Revaluation_RunOnItsScreen_BringsTheStockToTheCostSheetsValue()
+        Clear()
+        Exec("REPLACE INTO IM_tblEvalute (MRowID, PeriodID, BranchID) VALUES ('T9MEV', DATE_FORMAT(CURDATE(), '%Y/%m'), '" & JS_BranchID & "')")
+        Exec("INSERT INTO IM_tblEvaluteItem (MRowID, ItemID, CostUM1) VALUES ('T9MEV', '" & Item & "', 120)")
+        Stock("II", S1, 10D, 1000D, Today)
+        IssueRun("IMZE")
+        Assert.Equal({"1200"}, Rows(Value(S1)))
+    End Sub
+
+    ' IMZB brings the store's quantities to 0 and, with its box "no change of value" on, as it opens, leaves the value.
+    <Fact>
+    Public Sub ClearingRemainders_SavedOnItsScreen_BringsTheQuantityToZeroAndLeavesTheValue()
+        Clear()
+        Stock("II", S1, 10D, 1000D, Today) : Stock("IE", S1, 4D, 300D, Today)
+        IssueRun("IMZB")
+        Assert.Equal(0D, Bal(S1))
+        Assert.Equal({"700"}, Rows(Value(S1)))
+    End Sub
+
+    ' IM86 counts what the issues took out for use, not what a receipt with an offsetting account brought in.
+    <Fact>
+    Public Sub UsageOfMaterials_LeavesAPurchaseReceiptOut()
+        Clear()
+        Stock("II", S1, 10D, 1000D, Today) : Stock("IE", S1, 4D, 400D, Today)
+        Exec("UPDATE IM_tblEntryItem SET OffAcctID = '" & Acct & "' WHERE ItemID = '" & Item & "'")
+        Dim screen = Session.Open("IM86")
+        Session.Find(Of AP.AP_ucPrintListed)(screen, "AP_ItemListed1").Text = Item
+        Session.Press(screen, "btnGrid")
+        Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
+        Assert.Equal({4}, Enumerable.Range(0, grid.RowCount).Select(Function(i) CInt(grid.GetRowCellValue(i, "QtyUM1"))))
     End Sub
 End Class
