@@ -458,9 +458,9 @@ Public Class CatalogTests
     <Fact>
     Public Sub SexList_ListsTheSexesThatOnlyTheVendorEdits()
         Dim screen = Session.Open("CLHS")
-        Assert.True(RowOf(Session.Find(Of GridView)(screen, "dgvList"), "SexID", "F") >= 0)
+        Assert.True(RowOf(Session.Find(Of GridView)(screen, "dgvList"), "SexID", "NU") >= 0)
         Assert.False(Session.Find(Of Button)(screen, "btnAdd").Enabled)
-        Assert.Contains(PrintOf(screen), Function(l) l.StartsWith("F "))
+        Assert.Contains(PrintOf(screen), Function(l) l.StartsWith("NU "))
     End Sub
 
     ''' <summary>Opens the mapping screen and finds the finished good A9P7 by its code, as the find bar asks.</summary>

@@ -128,7 +128,7 @@ Public Class ReportTests
         If academic.ListCount() = 0 Then academic.ListAdd()("AcademicID") = "TWORD" : academic.ListSave()
         Dim screen = Session.Open("HRE")
         Session.Press(screen, "btnAdd")
-        Dim values = {"txtEmpID", "TWORD1", "txtEmpName", "Nguyễn Văn Thử", "cmbBirthPlaceID", "TWORD", "txtPermanentAddr", "1 Đường Thử", "cmbSexID", "M", "cmbAcademicID", "TWORD"}
+        Dim values = {"txtEmpID", "TWORD1", "txtEmpName", "Nguyễn Văn Thử", "cmbBirthPlaceID", "TWORD", "txtPermanentAddr", "1 Đường Thử", "cmbSexID", "NAM", "cmbAcademicID", "TWORD"}
         For i = 0 To values.Length - 1 Step 2
             Session.Enter(screen, values(i), values(i + 1))
         Next
