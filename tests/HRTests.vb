@@ -30,7 +30,7 @@ Public Class HRTests
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each t In {"EmpList", "EmpJob", "EmpContract", "EmpSalary", "EmpBank", "EmpQuit", "EmpAcciHist", "EmpAddr", "EmpAcciInsur", "EmpFamily",
                          "EmpPunish", "EmpUniform", "FoodsEmp", "Maternity"}
-            Exec("DELETE FROM HR_tbl" & t & " WHERE EmpRowID = '" & Emp & "'")
+            Exec("DELETE FROM HR_tbl" & t & " WHERE EmpRowID IN ('" & Emp & "', 'THR2')")
         Next
         Exec("DELETE FROM HR_tblEmpSalaryA WHERE RowID = 'THR1P'")
         Exec("DELETE FROM HR_tblMaternityDetail WHERE RowID = 'THR1P'")
@@ -47,6 +47,12 @@ Public Class HRTests
         Dispose()
         Exec("INSERT INTO HR_tblEmpList (EmpRowID, EmpID, EmpName, EnterDate, SexID) VALUES ('" & Emp & "', '" & Emp & "', 'Nhân viên HR', '2020-01-01', 'NAM')")
         Exec("INSERT INTO HR_tblEmpJob (RowID, EmpRowID, BranchID, Date1) VALUES ('" & Emp & "', '" & Emp & "', 'CN01', '2020-01-01')")
+    End Sub
+
+    ' A second employee, THR2, at work in CN01 since 2020, of the sex that the sex list (HRE's combo) names in English as given.
+    Private Sub Employee2(sex As String)
+        Exec("INSERT INTO HR_tblEmpList (EmpRowID, EmpID, EmpName, EnterDate, SexID) SELECT 'THR2', 'THR2', 'Nhân viên HR 2', '2020-01-01', x.SexID FROM CL_tblSexList x WHERE x.SexName2 = '" & sex & "'")
+        Exec("INSERT INTO HR_tblEmpJob (RowID, EmpRowID, BranchID, Date1) VALUES ('THR2', 'THR2', 'CN01', '2020-01-01')")
     End Sub
 
     Private Shared Sub OnDialog(Of T As Form)(work As Action(Of T), open As Action)
@@ -163,6 +169,27 @@ Public Class HRTests
         Next
     End Sub
 
+    ' HRE's employee picker (HR_frmEmpMulti, here the introducer's) leaves the locked employee out; HRE itself still lists and edits him.
+    <Fact>
+    Public Sub EmpPicker_LeavesALockedEmployeeOut()
+        Employee()
+        Employee2("Female")
+        Exec("UPDATE HR_tblEmpList SET IsLocked = 1 WHERE EmpRowID = '" & Emp & "'")
+        Dim screen = Session.Open("HRE")
+        Dim list = Session.Find(Of GridView)(screen, "dgvList")
+        list.FocusedRowHandle = RowOf(list, "EmpID", Emp)
+        Session.Press(screen, "btnEdit")
+        Dim box = Session.Find(Of DevExpress.XtraEditors.ButtonEdit)(screen, "txtIntroducedby")
+        Dim offered As String() = Nothing
+        OnDialog(Of HR_frmEmpMulti)(Sub(f)
+                                        Session.Find(Of JS_FindBar)(f, "JS_FindBar1").Find()
+                                        Dim picker = Session.Find(Of GridView)(f, "dgvList")
+                                        offered = Enumerable.Range(0, picker.RowCount).Select(Function(i) CStr(picker.GetRowCellValue(i, "EmpID"))).ToArray()
+                                    End Sub, Sub() box.PerformClick(box.Properties.Buttons(0)))
+        Assert.Contains("THR2", offered)
+        Assert.DoesNotContain(Emp, offered)
+    End Sub
+
     <Fact>
     Public Sub Allowance_SavesAndItsApplyKindIsKeptOnReopen()
         Dispose()
@@ -261,6 +288,21 @@ Public Class HRTests
         Dim row = RowOf(view, "EmpID", Emp)
         Assert.Equal(5000000D, CDec(view.GetRowCellValue(row, "SalaryBasicOld")))
         Assert.Equal(1500000D, CDec(view.GetRowCellValue(row, "SalaryBasicInc")))
+    End Sub
+
+    ' HR79 counts a man and a woman of the job title apart, by the codes of the sex list (HRE's combo) named Male and Female.
+    <Fact>
+    Public Sub HeadCount_CountsAManAndAWoman()
+        Employee()
+        Exec("UPDATE HR_tblEmpList SET SexID = (SELECT x.SexID FROM CL_tblSexList x WHERE x.SexName2 = 'Male') WHERE EmpRowID = '" & Emp & "'")
+        Employee2("Female")
+        Exec("INSERT IGNORE INTO CL_tblJobTitle (JobTitleID, JobTitleName1) VALUES ('THRJ', 'Thợ HR')")
+        Exec("UPDATE HR_tblEmpJob SET JobTitleID = 'THRJ' WHERE EmpRowID IN ('" & Emp & "', 'THR2')")
+        Dim screen = Session.Open("HR79")
+        Session.Press(screen, "btnGrid")
+        Dim view = Session.Find(Of GridView)(screen, "dgvView")
+        Dim row = RowOf(view, "JobTitleID", "THRJ")
+        Assert.Equal("2 1 1", String.Join(" ", {"iCount", "iMan", "iWoman"}.Select(Function(c) CInt(view.GetRowCellValue(row, c)))))
     End Sub
 
     ' Each report's Print previews its template (ReportID the menu code) over the rows its procedure wrote: the employee's row that the

@@ -284,5 +284,5 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 INSERT INTO AP_tblFindBar (FindID, DataFind, DataField, DataType, DataCaption1, DataCaption2, DataFunc, iRow) VALUES
 ('HRE', 'EmpID', 'EmpID', 4, N'Mã NV', 'Code', 'Like', 1), ('HRE', 'EmpName', 'EmpName', 4, N'Họ và tên', 'Name', 'Like', 2),
 ('HRE', 'BranchID3', 'BranchID3', 4, N'Đơn vị', 'Branch', '=', 3), ('HRE', 'BranchID', 'BranchID', 4, N'Đơn vị (phiếu)', 'Branch (sheet)', '=', 4),
-('HRE', 'IsQuited', 'IsQuited', 1, N'Đã nghỉ việc', 'Quitted', '=', 5),
+('HRE', 'IsQuited', 'IsQuited', 1, N'Đã nghỉ việc', 'Quitted', '=', 5), ('HRE', 'IsLocked', 'IsLocked', 5, N'Khóa', 'Locked', '=', 6),
 ('HRA', 'E.AllowanceID', 'AllowanceID', 4, N'Mã', 'Code', 'Like', 1), ('HRA', 'E.AllowanceName1', 'AllowanceName1', 4, N'Tên', 'Name', 'Like', 2);
