@@ -327,7 +327,7 @@ Public Class HTTests
             report.Dispose()
         Next
         Assert.Equal({"HT61:EmpID=HTT1,WorkHourT=1.00,ShiftID=HTT8,OffDay2=0.0000;EmpID=HTT2,WorkHourT=0.00,ShiftID=HTTP,OffDay2=1.0000",
-                      "HT68:EmpID=HTT1,ShiftID=HTT8,LateMin=30",
+                      "HT68:EmpID=HTT1,WorkHourT=1.00",
                       "HT72:EmpID=HTT1,WorkHourT=0.00,ShiftID=HTT8,LateMin=30,WorkHour=7.50",
                       "HT63:EmpID=HTT1,WorkHourT=1.00,OverHour=2.00",
                       "HT64:EmpID=HTT1,OverHour=2.00,ShiftID=HTT8",
@@ -351,7 +351,7 @@ Public Class HTTests
         Dim main As Form = Nothing, seen As New List(Of String)
         Dim shown As New Dictionary(Of String, String) From {
             {"HT62", "1 0 0 0 9 0 1 0"}, {"HT63", "HTT1 Nhân viên 1 Tổ chấm công 1 0 1 2"}, {"HT64", "HTT8    2"}, {"HT65", "HTTP Nghỉ phép 8"},
-            {"HT66", "HTT2 Nhân viên 2 Tổ chấm công HTTP Nghỉ phép 1 0 1 8"}, {"HT67", "HTTP HTT8 Ca hành chính 9 1"}, {"HT68", "HTT8   30 0 Đi trễ"},
+            {"HT66", "HTT2 Nhân viên 2 Tổ chấm công HTTP Nghỉ phép 1 0 1 8"}, {"HT67", "HTTP HTT8 Ca hành chính 9 1"}, {"HT68", "1 1 Giờ TC/Ngày"},
             {"HT72", "HTT8   7.5 0 0 30 0"}, {"HT73", "HTTS Dòng thử     20"}, {"HT71", "HTT1 Nhân viên 1 Tổ chấm công HTTS Dòng thử     30"},
             {"HT76", "HTT1 Nhân viên 1 Tổ chấm công HTTS Dòng thử 30 HTTS2 2 60"}, {"HT77", "HTTS Dòng thử     40 2"}, {"HT78", "HTTS Dòng thử     1500"},
             {"HT79", "HTT1 Nhân viên 1 Tổ chấm công 1.2 0 False 1"}, {"HT81", "12 2 0 14"}}
@@ -610,6 +610,39 @@ Public Class HTTests
         Session.Press(sc, "btnSave")
         Exec("DROP TABLE " & z & "ShiftVert`") : Exec("DROP TABLE " & z & "TimeOver`")
         Assert.Equal("HTT2:3.00:Từ Excel", CStr(Scalar("SELECT GROUP_CONCAT(d.EmpRowID, ':', d.OverHour, ':', d.Remark) FROM HT_tblTimeOver h JOIN HT_tblTimeOverDetail d ON d.MRowID = h.MRowID WHERE h.Memo1 = 'Tăng ca Excel'")))
+    End Sub
+
+    ' HT68's first option (Giờ TC/Ngày) lists HTT1's overtime a day from the time lines, a day without overtime left out.
+    <Fact>
+    Public Sub TimeRule_ListsTheOvertimeHoursADay()
+        Rows()
+        Exec("INSERT INTO HT_tblTime (MRowID, MenuID, DepartID) VALUES ('HTTR1', 'HTV', 'HTTD')")
+        For i = 0 To 2
+            Exec("INSERT INTO HT_tblTimeDetail (MRowID, EmpRowID, ShiftID, WorkDate, WorkHour1, WorkHourT1) VALUES ('HTTR1', 'HTT1', 'HTT8', '" &
+                 Day1.AddDays(i).ToString("yyyy-MM-dd") & "', " & {9, 8, 10}(i) & ", " & {1, 0, 2}(i) & ")")
+        Next
+        Dim screen = Session.Open("HT68")
+        Session.Press(screen, "btnGrid")
+        Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
+        Assert.Equal({Day1.ToString("dd") & ":1.00", Day1.AddDays(2).ToString("dd") & ":2.00"},
+                     Enumerable.Range(0, grid.RowCount).Select(Function(i) CDate(grid.GetRowCellValue(i, "WorkDate")).ToString("dd") & ":" & CStr(grid.GetRowCellValue(i, "WorkHourT"))))
+    End Sub
+
+    ' HT91's detail page shows the time lines of the employee focused on its list, HTT1's four.
+    <Fact>
+    Public Sub ViewCheck_DetailShowsTheEmployeesTimeLines()
+        Rows()
+        Exec("INSERT INTO HT_tblTime (MRowID, MenuID, DepartID) VALUES ('HTTR1', 'HTV', 'HTTD')")
+        For i = 0 To 3
+            Exec("INSERT INTO HT_tblTimeDetail (MRowID, EmpRowID, ShiftID, WorkDate, WorkHour1) VALUES ('HTTR1', 'HTT1', 'HTT8', '" & Day1.AddDays(i).ToString("yyyy-MM-dd") & "', 8)")
+        Next
+        Dim screen = Session.Open("HT91")
+        Session.Press(screen, "btnAdd")
+        Dim list = Session.Find(Of GridView)(screen, "dgvList")
+        list.FocusedRowHandle = Enumerable.Range(0, list.RowCount).Single(Function(i) CStr(list.GetRowCellValue(i, "EmpID")) = "HTT1")
+        Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabCheck").SelectedTabPage = Session.Find(Of DevExpress.XtraTab.XtraTabPage)(screen, "page2")
+        Application.DoEvents()
+        Assert.Equal(4, Session.Find(Of GridView)(screen, "dgvDetail").RowCount)
     End Sub
 
     ' HT91: the employee box's picker lists the employees not locked (HRE with IsLocked 0); the one picked fills the box.

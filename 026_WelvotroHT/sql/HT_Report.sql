@@ -1,4 +1,4 @@
--- HT's time reports (HT61 detailed and HT62 monthly time sheets, HT68 the clock's rule breaches, HT72 time cards), HT98/99's monthly
+-- HT's time reports (HT61 detailed and HT62 monthly time sheets, HT68 the time rules' breaches, HT72 time cards), HT98/99's monthly
 -- totals (HT_spMaster_Calc into HT_tblMaster) and HT91's check, all from the time sheets' lines (HT_tblTimeDetail) and the clock's days
 -- (HT_tblMachineWork). A line of a day-off sheet (HTA) counts as time off, paid when its shift is (iSalary1 > 0); a bonus sheet's (HTB) as
 -- bonus days; days are hours over the shift's hours times its work (ShiftWork).
@@ -75,21 +75,25 @@ BEGIN
     DROP TEMPORARY TABLE IF EXISTS HT_tmpEmp;
 END //
 
--- The clock's days that break a rule: iRule 1 late in, 2 early out, 3 a single scan, 0 any of them.
+-- HT68: each employee's overtime hours (the time lines' WorkHourT1 + WorkHourT2) a day (iRule 1), week (2), month (3) or year (4), where he
+-- worked some, and his runs of more than 6 working days in a row (5): from the first day (WorkDate) to the last (Date2), with the days worked.
 CREATE PROCEDURE HT_rpt68TimeRule(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(250), IN EmpID VARCHAR(250), IN UserID VARCHAR(20),
     IN iRule TINYINT, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    CALL HT_spEmpScope(SessionID, DepartID, EmpID, Date1, Date2);
+    CALL HT_spTimeLines(SessionID, DepartID, EmpID, Date1, Date2);
     DROP TEMPORARY TABLE IF EXISTS HT_tmpOut;
     CREATE TEMPORARY TABLE HT_tmpOut AS
-    SELECT t.EmpID, t.EmpName, t.DepartName, w.WorkDate, w.ShiftID, w.TimeIn, w.TimeOut, w.ScanCount, w.LateMin, w.EarlyMin, w.WorkHour,
-           CASE WHEN w.ScanCount = 1 THEN N'Thiếu dấu chấm' WHEN w.LateMin > 0 AND w.EarlyMin > 0 THEN N'Đi trễ, về sớm'
-                WHEN w.LateMin > 0 THEN N'Đi trễ' ELSE N'Về sớm' END AS RuleName
-      FROM HT_tblMachineWork w JOIN HT_tmpEmp t ON t.EmpRowID = w.EmpRowID
-     WHERE w.WorkDate BETWEEN Date1 AND Date2
-       AND ((IFNULL(iRule, 0) IN (0, 1) AND w.LateMin > 0) OR (IFNULL(iRule, 0) IN (0, 2) AND w.EarlyMin > 0) OR (IFNULL(iRule, 0) IN (0, 3) AND w.ScanCount = 1))
-     ORDER BY t.EmpID, w.WorkDate;
+    SELECT t.EmpID, t.EmpName, t.DepartName, MIN(q.WorkDate) AS WorkDate, MAX(q.WorkDate) AS Date2, COUNT(*) AS WorkDay, SUM(q.WorkHourT) AS WorkHourT,
+           ELT(iRule, N'Giờ TC/Ngày', N'Giờ TC/Tuần', N'Giờ TC/Tháng', N'Giờ TC/Năm', N'Quá 6 ngày liên tục') AS RuleName
+      FROM (SELECT l.EmpRowID, l.WorkDate, SUM(l.WorkHourT1 + l.WorkHourT2) AS WorkHourT, ROW_NUMBER() OVER (PARTITION BY l.EmpRowID ORDER BY l.WorkDate) AS iRow
+              FROM HT_tmpLine l WHERE l.MenuID <> 'HTB' AND l.OffHour1 + l.OffHour2 = 0 AND l.WorkHour1 + l.WorkHour2 > 0 GROUP BY l.EmpRowID, l.WorkDate) q
+      JOIN HT_tmpEmp t ON t.EmpRowID = q.EmpRowID
+     GROUP BY t.EmpRowID, t.EmpID, t.EmpName, t.DepartName, ELT(iRule, q.WorkDate, YEARWEEK(q.WorkDate, 3), DATE_FORMAT(q.WorkDate, '%Y%m'), YEAR(q.WorkDate),
+              q.WorkDate - INTERVAL q.iRow DAY)
+    HAVING IF(iRule = 5, COUNT(*) > 6, SUM(q.WorkHourT) > 0)
+     ORDER BY t.EmpID, MIN(q.WorkDate);
     CALL HT_spOutput(OutputName, 'HT_tmp68TimeRule', IsReturn);
+    DROP TEMPORARY TABLE IF EXISTS HT_tmpLine;
     DROP TEMPORARY TABLE IF EXISTS HT_tmpEmp;
 END //
 
@@ -126,14 +130,15 @@ BEGIN
     DROP TEMPORARY TABLE IF EXISTS HT_tmpEmp;
 END //
 
--- HT91: the period's days an employee, as the sheets give them and as the clock does.
+-- HT91: the period's days an employee, as the sheets give them and as the clock does; WorkDate (the period's first day) names the month of
+-- his lines that HT_spViewCheck12 gives the detail page.
 CREATE PROCEDURE HT_spViewCheck11(IN PeriodID VARCHAR(10), IN BranchID VARCHAR(250), IN DepartID VARCHAR(250), IN EmpID VARCHAR(250))
 BEGIN
     DECLARE vD1 DATE;
     DECLARE vD2 DATE;
     SELECT p.Date1, p.Date2 INTO vD1, vD2 FROM AD_tblPeriodList p WHERE p.PeriodID = PeriodID;
     CALL HT_spTimeLines('', DepartID, EmpID, vD1, vD2);
-    SELECT t.EmpRowID, t.EmpID, t.EmpName, t.DepartName, IFNULL(SUM(l.WorkDayO), 0) AS WorkDayO, IFNULL(SUM(l.WorkHour1 + l.WorkHour2), 0) AS WorkHour,
+    SELECT t.EmpRowID, t.EmpID, t.EmpName, t.DepartName, vD1 AS WorkDate, IFNULL(SUM(l.WorkDayO), 0) AS WorkDayO, IFNULL(SUM(l.WorkHour1 + l.WorkHour2), 0) AS WorkHour,
            (SELECT COUNT(*) FROM HT_tblMachineWork w WHERE w.EmpRowID = t.EmpRowID AND w.WorkDate BETWEEN vD1 AND vD2 AND w.WorkHour > 0) AS MachineDay,
            (SELECT IFNULL(SUM(w.WorkHour), 0) FROM HT_tblMachineWork w WHERE w.EmpRowID = t.EmpRowID AND w.WorkDate BETWEEN vD1 AND vD2) AS MachineHour
       FROM HT_tmpEmp t LEFT JOIN HT_tmpLine l ON l.EmpRowID = t.EmpRowID
