@@ -16,6 +16,7 @@ Public Class HSTests
         For Each t In {"HR_tblEmpJob", "HR_tblEmpSalary", "HR_tblEmpList", "HS_tblSalary"}
             Exec("DELETE FROM " & t & " WHERE EmpRowID LIKE 'HST%'")
         Next
+        Exec("DELETE FROM HT_tblItemDetail WHERE MRowID LIKE 'HST%'") : Exec("DELETE FROM HT_tblItem WHERE MRowID LIKE 'HST%'")
     End Sub
 
     Private Shared Sub Exec(sql As String)
@@ -125,6 +126,22 @@ Public Class HSTests
         Dim report = Session.Open("HS31")
         Session.Press(report, "btnGrid")
         Assert.Equal("HST1=6527500 HST2=" & Math.Round(6500000D * work / 26).ToString("0"), Cells(Session.Find(Of GridView)(report, "dgbGrid"), "RemainAmt"))
+    End Sub
+
+    ' HS98: HST1's 200 pieces of the period (an HT22 sheet) at the rate sheet's (HTP) 2,300 for their series are his piece pay, added to
+    ' his pay; HS34 lists it.
+    <Fact>
+    Public Sub MasterCalc_PaysThePiecesAtTheirRate()
+        Staff()
+        Dim p = "'" & JS_PeriodID & "'", d1 = "(SELECT p.Date1 FROM AD_tblPeriodList p WHERE p.PeriodID = " & p & ")"
+        Exec("INSERT INTO HT_tblItem (MRowID, MenuID, BranchID, PeriodID, PeriodID1, PeriodID2, WorkDate) SELECT 'HSTI', 'HT22', 'CN01', " & p & ", '', '', " & d1 &
+             " UNION ALL SELECT 'HSTR', 'HTP', 'CN01', '', " & p & ", " & p & ", NULL")
+        Exec("INSERT INTO HT_tblItemDetail (MRowID, EmpRowID, WorkDate, SeriesID, QtyUM, Price1) SELECT 'HSTI', 'HST1', " & d1 & ", 'HSTS', 200, 0 UNION ALL SELECT 'HSTR', '', NULL, 'HSTS', 0, 2300")
+        Run(Of Welvotro.HS.HS_frmMaster_Calc)("HS98")
+        Assert.Equal("460000 10460000", Amount("HS_tblSalary", "SalaryAmt2", "EmpRowID = 'HST1'") & " " & Amount("HS_tblSalary", "SalaryAmt", "EmpRowID = 'HST1'"))
+        Dim report = Session.Open("HS34")
+        Session.Press(report, "btnGrid")
+        Assert.Equal("HST1=460000", Cells(Session.Find(Of GridView)(report, "dgbGrid"), "SalaryAmt"))
     End Sub
 
     ' HSV then HS93: the advance amount set for HST1 is what the advance run pays him; HST2, with none, gets his basic pay's share

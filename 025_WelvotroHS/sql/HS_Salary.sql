@@ -148,7 +148,9 @@ DELIMITER //
 -- the period's end (basic, insurance and bonus pay, standard days iDayStd, 26 when none, the insurance and tax flags and the PIT table),
 -- the days employed in the period (from entry or to leaving, on the standard days), the dependants for tax (HR_tblEmpFamily.IsPIT);
 -- from HI's setup the employee's shares of the insurance, on the insurance pay up to each cap; from HS's own slips the advances paid
--- and the loan repayments of the period. Net pay RemainAmt = income - insurance - union fee - income tax - advances.
+-- and the loan repayments of the period; from HT the piece pay SalaryAmt2, the period's pieces (HT_spItemLines) each at the rate that HT92's
+-- check finds for it (HT_spViewCheck22: the latest rate sheet, HTP, in force with its item, series and step). Net pay RemainAmt = income -
+-- insurance - union fee - income tax - advances.
 CREATE PROCEDURE HS_spMaster_Calc(IN SessionID VARCHAR(20), IN BranchID VARCHAR(10), IN DepartID VARCHAR(50), IN PeriodID VARCHAR(10),
     IN EmpID VARCHAR(20), IN UserID VARCHAR(20))
 BEGIN
@@ -175,7 +177,13 @@ BEGIN
     DROP TEMPORARY TABLE IF EXISTS HR_tmpEmp;
     ALTER TABLE HS_tmpCalc ADD WorkDayO DECIMAL(18,2) NOT NULL DEFAULT 0, ADD SalaryAmt1 DECIMAL(18,2) NOT NULL DEFAULT 0,
         ADD BonusAmt DECIMAL(18,2) NOT NULL DEFAULT 0, ADD InsurAmt DECIMAL(18,2) NOT NULL DEFAULT 0, ADD UnionAmt DECIMAL(18,2) NOT NULL DEFAULT 0,
-        ADD AdvanceAmt DECIMAL(18,2) NOT NULL DEFAULT 0;
+        ADD AdvanceAmt DECIMAL(18,2) NOT NULL DEFAULT 0, ADD SalaryAmt2 DECIMAL(18,2) NOT NULL DEFAULT 0;
+    CALL HT_spItemLines('', '', '', vDate1, vDate2);
+    UPDATE HS_tmpCalc c SET c.SalaryAmt2 = (SELECT IFNULL(ROUND(SUM(l.QtyUM * IFNULL((SELECT x.Price1 FROM HT_tblItem p JOIN HT_tblItemDetail x ON x.MRowID = p.MRowID
+        WHERE p.MenuID = 'HTP' AND x.ItemID = l.ItemID AND x.SeriesID = l.SeriesID AND x.StepID = l.StepID
+          AND PeriodID BETWEEN p.PeriodID1 AND IF(p.PeriodID2 = '', PeriodID, p.PeriodID2) ORDER BY p.PeriodID1 DESC LIMIT 1), 0)), 0), 0)
+        FROM HT_tmpItemLine l WHERE l.EmpRowID = c.EmpRowID);
+    DROP TEMPORARY TABLE IF EXISTS HT_tmpItemLine;
     UPDATE HS_tmpCalc c SET c.WorkDayO = IF(c.DaysIn >= vDays, c.DayStd, ROUND(c.DayStd * GREATEST(c.DaysIn, 0) / vDays, 1));
     UPDATE HS_tmpCalc c
       LEFT JOIN HI_tblSetup h ON TRUE
@@ -189,13 +197,13 @@ BEGIN
                         + (SELECT IFNULL(SUM(d.PayAmt), 0) FROM HS_tblLoanDetail d JOIN HS_tblLoan l ON l.MRowID = d.MRowID
                             WHERE d.SessionID = '' AND d.EmpRowID = c.EmpRowID AND l.PeriodID = PeriodID);
     DELETE s FROM HS_tblSalary s WHERE s.PeriodID = PeriodID AND s.Allowance = 0 AND s.EmpRowID IN (SELECT c.EmpRowID FROM HS_tmpCalc c);
-    INSERT INTO HS_tblSalary (PeriodID, EmpRowID, SalaryBasic, SalaryInsur, SalaryBonus, WorkDayO, SalaryAmt1, SalaryAmt, BonusAmt, InsurAmt, UnionAmt,
-                              AdvanceAmt)
-    SELECT PeriodID, c.EmpRowID, c.SalaryBasic, c.SalaryInsur, c.SalaryBonus, c.WorkDayO, c.SalaryAmt1, c.SalaryAmt1, c.BonusAmt, c.InsurAmt,
-           c.UnionAmt, c.AdvanceAmt
+    INSERT INTO HS_tblSalary (PeriodID, EmpRowID, SalaryBasic, SalaryInsur, SalaryBonus, WorkDayO, SalaryAmt1, SalaryAmt2, SalaryAmt, BonusAmt, InsurAmt,
+                              UnionAmt, AdvanceAmt)
+    SELECT PeriodID, c.EmpRowID, c.SalaryBasic, c.SalaryInsur, c.SalaryBonus, c.WorkDayO, c.SalaryAmt1, c.SalaryAmt2, c.SalaryAmt1 + c.SalaryAmt2, c.BonusAmt,
+           c.InsurAmt, c.UnionAmt, c.AdvanceAmt
       FROM HS_tmpCalc c
     ON DUPLICATE KEY UPDATE SalaryBasic = VALUES(SalaryBasic), SalaryInsur = VALUES(SalaryInsur), SalaryBonus = VALUES(SalaryBonus),
-        WorkDayO = VALUES(WorkDayO), WorkDayB = 0, OffDay2 = 0, SalaryAmt1 = VALUES(SalaryAmt1), SalaryAmt2 = 0, SalaryAmt = VALUES(SalaryAmt),
+        WorkDayO = VALUES(WorkDayO), WorkDayB = 0, OffDay2 = 0, SalaryAmt1 = VALUES(SalaryAmt1), SalaryAmt2 = VALUES(SalaryAmt2), SalaryAmt = VALUES(SalaryAmt),
         BonusAmt = VALUES(BonusAmt), InsurAmt = VALUES(InsurAmt), UnionAmt = VALUES(UnionAmt), AdvanceAmt = VALUES(AdvanceAmt);
     UPDATE HS_tblSalary s JOIN HS_tmpCalc c ON c.EmpRowID = s.EmpRowID
       LEFT JOIN HI_tblPITTable t ON t.PITID = c.PITID
