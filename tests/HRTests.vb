@@ -345,4 +345,17 @@ Public Class HRTests
         Assert.Contains(If(print = "HRFL", "THRF", Emp), texts)
         Assert.Contains(shown, texts)
     End Sub
+
+    ' HRA and HRG each print the allowance kinds added under them, not the other's.
+    <Fact>
+    Public Sub Allowance_PrintsTheKindsOfItsOwnMenu()
+        Dispose()
+        Exec("INSERT INTO HR_tblAllowance (AllowanceID, AllowanceName1, BranchID, CalcID, MenuID) VALUES ('THRA', 'Phụ cấp', 'CN01', 'C01', 'HRA'), ('THRG', 'Quà Tết', 'CN01', 'C99', 'HRG')")
+        For Each code In {"HRA", "HRG"}
+            Dim screen = Session.Open(code)
+            Session.Press(Session.Find(Of Control)(screen, "JS_ActionBar1"), "btnPrint")
+            Dim shown = Session.Printed(screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Last())
+            Assert.StartsWith(If(code = "HRA", "THRA Phụ cấp C01 ", "THRG Quà Tết C99 "), shown.Single(Function(l) l.StartsWith("THR")))
+        Next
+    End Sub
 End Class

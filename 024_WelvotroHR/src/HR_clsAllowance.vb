@@ -253,7 +253,7 @@ Public Class HR_clsAllowance
     End Function
     '实体:HR_clsAllowance.ListPrint
     Public Sub ListPrint()
-
+        FR.FR_MenuFR.ReportShow(New JS_ParaFR With {.ReportID = MenuID})
     End Sub
     '实体:HR_clsAllowance.ListExcel
     Public Sub ListExcel()

@@ -331,3 +331,22 @@ INSERT INTO FR_tblFastReportSQL (MRowID, DataID, SQLQuery, IsPivot) VALUES
 ('FRHRM01', 'DT1', 'SELECT * FROM [z@OutputName_HR_prtMaternity] ORDER BY AlertDate', 1),
 ('FRHRFL01', 'DT1', 'SELECT * FROM HR_tblFoodsList ORDER BY FoodsID', 1),
 ('FRHRFU01', 'DT1', 'SELECT * FROM [z@OutputName_HR_prtFoods] ORDER BY EmpID, WorkDate', 1);
+
+-- HRA's and HRG's allowance kinds over the catalog itself, those of the menu that added them (HR_clsAllowance.ListPrint runs no
+-- procedure; its ReportID is the menu code); HRG's template is HRA's under its own code.
+INSERT INTO FR_tblFastReport (MRowID, ReportID, ReportName1, ReportName2, ReportTitle1, ReportTitle2, FolderName, FileName, FileSource, iRow) VALUES
+('FRHRA01', 'HRA', N'Phụ cấp - biệt lệ', 'HRA', N'PHỤ CẤP - BIỆT LỆ', 'HRA', 'HR', 'HRA.frx', N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="HRA">
+  <Dictionary><TableDataSource Name="DT1" ReferenceName="Data.DT1" Enabled="true"/></Dictionary>
+  <ReportPage Name="Page1">
+    <ReportTitleBand Name="Title1" Width="718.2" Height="28.35"><TextObject Name="t1" Width="718.2" Height="28.35" Text="PHỤ CẤP - BIỆT LỆ" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/></ReportTitleBand>
+    <ColumnHeaderBand Name="Head1" Top="32.35" Width="718.2" Height="18.9"><TextObject Name="h1" Left="0.0" Width="119.7" Height="18.9" Text="Mã" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h2" Left="119.7" Width="119.7" Height="18.9" Text="Phụ cấp - biệt lệ" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h3" Left="239.4" Width="119.7" Height="18.9" Text="Cách tính" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h4" Left="359.1" Width="119.7" Height="18.9" Text="Mức" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h5" Left="478.8" Width="119.7" Height="18.9" Text="Đơn vị" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h6" Left="598.5" Width="119.7" Height="18.9" Text="Khóa" Font="Tahoma, 8pt, style=Bold"/></ColumnHeaderBand>
+    <DataBand Name="Data1" Top="55.25" Width="718.2" Height="18.9" DataSource="DT1"><TextObject Name="d1" Left="0.0" Width="119.7" Height="18.9" Text="[DT1.AllowanceID]"/><TextObject Name="d2" Left="119.7" Width="119.7" Height="18.9" Text="[DT1.AllowanceName1]"/><TextObject Name="d3" Left="239.4" Width="119.7" Height="18.9" Text="[DT1.CalcID]"/><TextObject Name="d4" Left="359.1" Width="119.7" Height="18.9" Text="[DT1.AmtTitular]" HorzAlign="Right"/><TextObject Name="d5" Left="478.8" Width="119.7" Height="18.9" Text="[DT1.BranchID]"/><TextObject Name="d6" Left="598.5" Width="119.7" Height="18.9" Text="[DT1.Locked]"/></DataBand>
+  </ReportPage>
+</Report>', 1);
+INSERT INTO FR_tblFastReportSQL (MRowID, DataID, SQLQuery, IsPivot) VALUES
+('FRHRA01', 'DT1', 'SELECT a.AllowanceID, a.AllowanceName1, a.CalcID, a.AmtTitular, a.BranchID, IF(a.IsLocked, ''x'', '''') AS Locked FROM HR_tblAllowance a WHERE a.MenuID = @ReportID ORDER BY a.iOrder, a.AllowanceID', 1);
+INSERT INTO FR_tblFastReport (MRowID, ReportID, ReportName1, ReportName2, ReportTitle1, ReportTitle2, FolderName, FileName, FileSource, iRow)
+SELECT 'FRHRG01', 'HRG', f.ReportName1, 'HRG', f.ReportTitle1, 'HRG', f.FolderName, 'HRG.frx', REPLACE(f.FileSource, '"HRA"', '"HRG"'), f.iRow
+  FROM FR_tblFastReport f WHERE f.MRowID = 'FRHRA01';
+INSERT INTO FR_tblFastReportSQL (MRowID, DataID, SQLQuery, IsPivot) SELECT 'FRHRG01', q.DataID, q.SQLQuery, q.IsPivot FROM FR_tblFastReportSQL q WHERE q.MRowID = 'FRHRA01';
