@@ -264,6 +264,15 @@ Public Class EVTests
         Assert.Equal(0, seen("CN99"))
     End Sub
 
+    <Fact>
+    Public Sub LoginList_PrintsTheLoginsIntoThePreview()
+        Exec("REPLACE INTO EV_tblLoginList (LoginID, LoginName, ObjectID) VALUES ('EVU2', 'Khách in thử', 'KH01')")
+        Dim screen = Session.Open("EVU")
+        Session.Press(Session.Find(Of Control)(screen, "JS_ActionBar1"), "btnPrint")
+        Dim shown = Session.Printed(screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Last())
+        Assert.Contains(shown, Function(t) t.StartsWith("EVU2 Khách in thử  KH01 "))
+    End Sub
+
 #Region "Helpers"
     Private Shared Sub Exec(sql As String)
         With JS_SVR

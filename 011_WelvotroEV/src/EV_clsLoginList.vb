@@ -154,6 +154,7 @@ Public Class EV_clsLoginList
         Return ListData.Rows.Count
     End Function
     Public Sub ListPrint()
+        FR.FR_MenuFR.ReportShow(New JS_ParaFR With {.ReportID = "EVU"})
     End Sub
 
 End Class

@@ -181,3 +181,16 @@ INSERT INTO FR_tblFastReport (MRowID, ReportID, ReportName1, ReportName2, Report
 </Report>', 1);
 INSERT INTO FR_tblFastReportSQL (MRowID, DataID, SQLQuery, IsPivot) VALUES ('FREVINV01', 'DT1', 'SELECT * FROM [z@OutputName_EV_prtInvoice1]', 0),
 ('FREVINV01', 'DT2', 'SELECT * FROM [z@OutputName_EV_prtInvoice2] ORDER BY LineNo', 1);
+
+-- EVU's look-up logins over their table, with the customer's name (EV_clsLoginList.ListPrint runs no procedure).
+INSERT INTO FR_tblFastReport (MRowID, ReportID, ReportName1, ReportName2, ReportTitle1, ReportTitle2, FolderName, FileName, FileSource, iRow) VALUES
+('FREVU01', 'EVU', N'Tài khoản tra cứu hóa đơn', 'EVU', N'TÀI KHOẢN TRA CỨU HÓA ĐƠN', 'EVU', 'EV', 'EVU.frx', N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="EVU">
+  <Dictionary><TableDataSource Name="DT1" ReferenceName="Data.DT1" Enabled="true"/></Dictionary>
+  <ReportPage Name="Page1">
+    <ReportTitleBand Name="Title1" Width="718.2" Height="28.35"><TextObject Name="t1" Width="718.2" Height="28.35" Text="TÀI KHOẢN TRA CỨU HÓA ĐƠN" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/></ReportTitleBand>
+    <ColumnHeaderBand Name="Head1" Top="32.35" Width="718.2" Height="18.9"><TextObject Name="h1" Left="0.0" Width="102.6" Height="18.9" Text="Tài khoản" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h2" Left="102.6" Width="102.6" Height="18.9" Text="Tên" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h3" Left="205.2" Width="102.6" Height="18.9" Text="Email" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h4" Left="307.8" Width="102.6" Height="18.9" Text="Mã khách hàng" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h5" Left="410.4" Width="102.6" Height="18.9" Text="Tên khách hàng" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h6" Left="513.0" Width="102.6" Height="18.9" Text="Gửi mail" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h7" Left="615.6" Width="102.6" Height="18.9" Text="Khóa" Font="Tahoma, 8pt, style=Bold"/></ColumnHeaderBand>
+    <DataBand Name="Data1" Top="55.25" Width="718.2" Height="18.9" DataSource="DT1"><TextObject Name="d1" Left="0.0" Width="102.6" Height="18.9" Text="[DT1.LoginID]"/><TextObject Name="d2" Left="102.6" Width="102.6" Height="18.9" Text="[DT1.LoginName]"/><TextObject Name="d3" Left="205.2" Width="102.6" Height="18.9" Text="[DT1.LoginEmail]"/><TextObject Name="d4" Left="307.8" Width="102.6" Height="18.9" Text="[DT1.ObjectID]"/><TextObject Name="d5" Left="410.4" Width="102.6" Height="18.9" Text="[DT1.ObjectName1]"/><TextObject Name="d6" Left="513.0" Width="102.6" Height="18.9" Text="[DT1.MailSend]"/><TextObject Name="d7" Left="615.6" Width="102.6" Height="18.9" Text="[DT1.Locked]"/></DataBand>
+  </ReportPage>
+</Report>', 1);
+INSERT INTO FR_tblFastReportSQL (MRowID, DataID, SQLQuery, IsPivot) VALUES ('FREVU01', 'DT1', 'SELECT l.LoginID, l.LoginName, l.LoginEmail, l.ObjectID, IFNULL(o.ObjectName1, '''') AS ObjectName1, IF(l.IsMailSend, ''x'', '''') AS MailSend, IF(l.IsLocked, ''x'', '''') AS Locked FROM EV_tblLoginList l LEFT JOIN CL_tblObjectList o ON o.ObjectID = l.ObjectID ORDER BY l.LoginID', 1);
