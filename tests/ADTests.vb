@@ -260,6 +260,14 @@ Public Class ADTests
         Assert.Contains("ADMIN", users(""))
     End Sub
 
+    <Fact>
+    Public Sub BranchList_PrintsTheBranchesIntoThePreview()
+        Dim screen = Session.Open("ADB")
+        Session.Press(Session.Find(Of Control)(screen, "JS_ActionBar1"), "btnPrint")
+        Dim shown = Session.Printed(screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Last())
+        Assert.Contains(shown, Function(t) t.StartsWith("CN01 Chi nhánh chính "))
+    End Sub
+
     Private Shared Function Locked(user As String, trans As String) As Boolean
         Assert.True(frmLogin.LogIn(user, "pw"))
         Try

@@ -189,7 +189,7 @@ Public Class AD_clsBranchList
     End Function
 
     Sub ListPrint()
-
+        FR.FR_MenuFR.ReportShow(New Libs.JS_ParaFR With {.ReportID = MenuID})
     End Sub
 
 End Class
