@@ -1190,4 +1190,26 @@ Public Class MMTests
             Exec("CALL MM_spMaster_Del('T38P13')")
         End Try
     End Sub
+
+    ' MW's Print previews the statistic in focus: its product line with the order it was made for.
+    <Fact>
+    Public Sub Statistic_PrintsTheDocumentsProductLines()
+        Items()
+        Exec("REPLACE INTO MM_tblOrder (MRowID, OrderID, OrderDate, BranchID, TransID) VALUES ('T38O66', 'T38O-66', CURDATE(), '" & JS_BranchID & "', 'MO')")
+        Exec("REPLACE INTO MM_tblStatistic (MRowID, DocumentID, DocumentDate, ShiftID, BranchID) VALUES ('T38W66', 'T38W-66', CURDATE(), 'T38S', '" & JS_BranchID & "')")
+        Exec("REPLACE INTO MM_tblStatisticItem (RowID, MRowID, UMID, QtyUM1, ViewI3ID, MOMRowID, iRow) VALUES ('T38W661', 'T38W66', 'CAI', 15, '" & Product & "||', 'T38O66', 1)")
+        Try
+            Dim screen = Session.Open("MW")
+            Dim list = Session.Find(Of GridView)(screen, "dgvList")
+            list.FocusedRowHandle = Enumerable.Range(0, list.RowCount).Single(Function(i) CStr(list.GetRowCellValue(i, "DocumentID")) = "T38W-66")
+            Application.DoEvents()
+            Session.Press(Session.Find(Of Control)(screen, "JS_ActionBar1"), "btnPrint")
+            Dim shown = Session.Printed(screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Last())
+            Assert.Contains(shown, Function(t) t.StartsWith("T38W-66 T38S T38O-66 " & Product & " Áo thử CAI 15"))
+        Finally
+            Exec("DELETE FROM MM_tblStatisticItem WHERE MRowID = 'T38W66'")
+            Exec("DELETE FROM MM_tblStatistic WHERE MRowID = 'T38W66'")
+            Exec("DELETE FROM MM_tblOrder WHERE MRowID = 'T38O66'")
+        End Try
+    End Sub
 End Class

@@ -119,4 +119,20 @@ BEGIN
     CALL MM_spPrintKeep(OutputName, 'MM_tmpPrtMove');
 END //
 
+-- The production statistics' product lines (MW), each with its day's machine, shift and department and its order.
+CREATE PROCEDURE MM_prtStatistic(IN SessionID VARCHAR(20), IN OutputName VARCHAR(100))
+BEGIN
+    DROP TEMPORARY TABLE IF EXISTS MM_ttPrint;
+    CREATE TEMPORARY TABLE MM_ttPrint AS
+    SELECT w.MRowID, w.DocumentID, w.DocumentDate, w.BranchID, w.Memo1, w.ObjectID, IFNULL(o.ObjectName1, '') AS ObjectName1, w.MachineID,
+           IFNULL(e.MachineName1, '') AS MachineName1, w.ShiftID, w.RunHour, w.StopHour, d.iRow, SUBSTRING_INDEX(d.ViewI3ID, '|', 1) AS ItemID,
+           IFNULL(i.ItemName1, '') AS ItemName1, IFNULL(a.OrderID, '') AS MOID, d.UMID, d.QtyUM1, d.QtyUM2, d.IsScrap, w.CreatorID
+      FROM MM_tblStatistic w JOIN CZ_tblSelectedList s ON s.SessionID = SessionID AND s.MRowID = w.MRowID
+      JOIN MM_tblStatisticItem d ON d.MRowID = w.MRowID
+      LEFT JOIN CL_tblObjectList o ON o.ObjectID = w.ObjectID LEFT JOIN EM_tblMachine e ON e.MachineID = w.MachineID
+      LEFT JOIN CL_tblItemList i ON i.ItemID = SUBSTRING_INDEX(d.ViewI3ID, '|', 1) LEFT JOIN MM_tblOrder a ON a.MRowID = d.MOMRowID
+     ORDER BY w.DocumentDate, w.DocumentID, d.iRow;
+    CALL MM_spPrintKeep(OutputName, 'MM_tmpPrtStatistic');
+END //
+
 DELIMITER ;

@@ -173,7 +173,16 @@ Public Class MM_clsStatistic
         Return ListBind.Count
     End Function
     Sub ListPrint()
-
+        With JS_Common.JS_SVR
+            .SqlCmdType = CommandType.StoredProcedure
+            .SqlText = "MM_prtStatistic"
+            .SqlParaClear()
+            .SqlParaAdd("@SessionID", SessionID)
+            .SqlParaAdd("@OutputName", JS_Common.JS_OutputName)
+            ' The report is shown only after its data procedure succeeds.
+            If Not .ExecNonQuery Then Return
+        End With
+        FR.MenuFR.ReportShow(New JS_ParaFR With {.MenuID = Trans.TransID, .ReportID = Trans.TransID, .SessionID = SessionID})
     End Sub
     Sub InfoMO_Get(_MOID As String) 'Lấy thông tin lệnh sản xuất
         Dim mOrder As New MM_clsOrder

@@ -188,3 +188,18 @@ INSERT INTO FR_tblFastReportSQL (MRowID, DataID, SQLQuery, IsPivot) VALUES
 ('FRMMME01', 'DT1', 'SELECT * FROM [z@OutputName_IM_tmpMove] ORDER BY DocumentID, iRow', 1),
 ('FRMMMI01', 'DT1', 'SELECT t.*, IF(t.StoreID2 = '''', t.StoreID1, t.StoreID2) AS StoreID FROM [z@OutputName_IM_tmpMove] t ORDER BY t.DocumentID, t.iRow', 1),
 ('FRMMMM01', 'DT1', 'SELECT * FROM [z@OutputName_MM_tmpPrtMove] ORDER BY DocumentDate, DocumentID, iRow', 1);
+
+-- MW's production statistics: the day's document above its product lines, over MM_prtStatistic's table (MM_PrintDoc.sql).
+INSERT INTO FR_tblFastReport (MRowID, ReportID, ReportName1, ReportName2, ReportTitle1, ReportTitle2, FolderName, FileName, FileSource, iRow) VALUES
+('FRMMMW01', 'MW', N'Thống kê sản xuất', 'Production statistics', N'THỐNG KÊ SẢN XUẤT', 'PRODUCTION STATISTICS', 'MM', 'MM_prtStatistic.frx', N'<?xml version="1.0" encoding="utf-8"?>
+<Report ReportInfo.Name="MM_prtStatistic">
+  <Dictionary><TableDataSource Name="DT1" ReferenceName="Data.DT1" Enabled="true"/></Dictionary>
+  <ReportPage Name="Page1">
+    <ReportTitleBand Name="Title1" Width="718.2" Height="28.35"><TextObject Name="t1" Width="718.2" Height="28.35" Text="THỐNG KÊ SẢN XUẤT" HorzAlign="Center" Font="Tahoma, 12pt, style=Bold"/></ReportTitleBand>
+    <PageHeaderBand Name="PageHead1" Top="32.35" Width="718.2" Height="18.9"><TextObject Name="p1" Left="0.0" Width="179.6" Height="18.9" Text="Số phiếu: [DT1.DocumentID]"/><TextObject Name="p2" Left="179.6" Width="179.6" Height="18.9" Text="Ngày: [DT1.DocumentDate]"/><TextObject Name="p3" Left="359.2" Width="179.6" Height="18.9" Text="Bộ phận: [DT1.ObjectName1]"/><TextObject Name="p4" Left="538.8" Width="179.6" Height="18.9" Text="Máy: [DT1.MachineName1]"/></PageHeaderBand>
+    <ColumnHeaderBand Name="Head1" Top="55.25" Width="718.2" Height="18.9"><TextObject Name="h1" Left="0.0" Width="102.6" Height="18.9" Text="Số phiếu" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h2" Left="102.6" Width="102.6" Height="18.9" Text="Ca" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h3" Left="205.2" Width="102.6" Height="18.9" Text="Lệnh SX" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h4" Left="307.8" Width="102.6" Height="18.9" Text="Mã hàng" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h5" Left="410.4" Width="102.6" Height="18.9" Text="Tên hàng" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h6" Left="513.0" Width="102.6" Height="18.9" Text="ĐVT" Font="Tahoma, 8pt, style=Bold"/><TextObject Name="h7" Left="615.6" Width="102.6" Height="18.9" Text="Số lượng" HorzAlign="Right" Font="Tahoma, 8pt, style=Bold"/></ColumnHeaderBand>
+    <DataBand Name="Data1" Top="78.15" Width="718.2" Height="18.9" DataSource="DT1"><TextObject Name="d1" Left="0.0" Width="102.6" Height="18.9" Text="[DT1.DocumentID]"/><TextObject Name="d2" Left="102.6" Width="102.6" Height="18.9" Text="[DT1.ShiftID]"/><TextObject Name="d3" Left="205.2" Width="102.6" Height="18.9" Text="[DT1.MOID]"/><TextObject Name="d4" Left="307.8" Width="102.6" Height="18.9" Text="[DT1.ItemID]"/><TextObject Name="d5" Left="410.4" Width="102.6" Height="18.9" Text="[DT1.ItemName1]"/><TextObject Name="d6" Left="513.0" Width="102.6" Height="18.9" Text="[DT1.UMID]"/><TextObject Name="d7" Left="615.6" Width="102.6" Height="18.9" Text="[DT1.QtyUM1]" HorzAlign="Right"/></DataBand>
+  </ReportPage>
+</Report>', 1);
+INSERT INTO FR_tblFastReportSQL (MRowID, DataID, SQLQuery, IsPivot) VALUES
+('FRMMMW01', 'DT1', 'SELECT * FROM [z@OutputName_MM_tmpPrtStatistic] ORDER BY DocumentDate, DocumentID, iRow', 1);
