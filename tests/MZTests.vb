@@ -293,4 +293,20 @@ Public Class MZTests
         Exec("DELETE FROM GA_tblEntry WHERE MRowID IN ('T9ZP7', 'T9ZP8')")
         Assert.Contains(shown, texts)
     End Sub
+
+    ' MZ12's Print previews the price list in focus: its lines below its period and memo.
+    <Fact>
+    Public Sub InputUnit_PrintsThePriceListInFocus()
+        Clear()
+        Exec("INSERT INTO MZ_tblInputUnit (MRowID, BranchID, PeriodID, Memo1) VALUES ('T9ZI1', '" & JS_BranchID & "', '2026/07', 'T9Z')")
+        Exec("INSERT INTO MZ_tblInputUnitItem (MRowID, ItemID, CostAmt1, CostAmt2, CostAmt7) VALUES ('T9ZI1', '" & Product & "', 10, 5, 2)")
+        Dim screen = Session.Open("MZ12")
+        Dim list = Session.Find(Of GridView)(screen, "dgvList")
+        list.FocusedRowHandle = Enumerable.Range(0, list.RowCount).Single(Function(i) CStr(list.GetRowCellValue(i, "Memo1")) = "T9Z")
+        Application.DoEvents()
+        Session.Press(Session.Find(Of Control)(screen, "JS_ActionBar1"), "btnPrint")
+        Dim shown = Session.Printed(screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Last())
+        Assert.Contains(shown, Function(t) t.Contains("Diễn giải: T9Z"))
+        Assert.Contains(shown, Function(t) t.StartsWith(Product & " Áo thử   CAI 10 5 2 17"))
+    End Sub
 End Class

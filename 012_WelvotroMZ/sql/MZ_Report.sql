@@ -310,4 +310,18 @@ BEGIN
     CALL MZ_spReport_Output(OutputName, 'Unfinished', 0);
 END //
 
+-- MZ12's print: the lines of the price lists picked under SessionID (CZ_tblSelectedList, Func.ListPrt) below their period and branch,
+-- into z<OutputName>_MZ_tmpPrtInputUnit1.
+CREATE PROCEDURE MZ_prtInputUnit(IN SessionID VARCHAR(20), IN OutputName VARCHAR(100))
+BEGIN
+    DROP TEMPORARY TABLE IF EXISTS MZ_tmpOut;
+    CREATE TEMPORARY TABLE MZ_tmpOut AS
+    SELECT u.MRowID, u.PeriodID, u.BranchID, u.Memo1, u.Memo2, i.ItemID, IFNULL(c.ItemName1, '') AS ItemName1, i.ColorID, i.SizeID,
+           IFNULL(c.UMID1, '') AS UMID1, i.CostAmt1, i.CostAmt2, i.CostAmt7, i.CostAmt1 + i.CostAmt2 + i.CostAmt7 AS CostUM1, i.Remark, i.RowID
+      FROM MZ_tblInputUnit u JOIN CZ_tblSelectedList s ON s.SessionID = SessionID AND s.MRowID = u.MRowID
+      JOIN MZ_tblInputUnitItem i ON i.MRowID = u.MRowID LEFT JOIN CL_tblItemList c ON c.ItemID = i.ItemID
+     ORDER BY u.PeriodID, u.BranchID, i.RowID;
+    CALL MZ_spReport_Output(OutputName, 'PrtInputUnit', 0);
+END //
+
 DELIMITER ;

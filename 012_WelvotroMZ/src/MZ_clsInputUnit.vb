@@ -161,6 +161,15 @@ Public Class MZ_clsInputUnit
         End If
     End Function
     Sub ListPrint()
+        With JS_SVR
+            .SqlCmdType = CommandType.StoredProcedure
+            .SqlText = "MZ_prtInputUnit"
+            .SqlParaClear()
+            .SqlParaAdd("@SessionID", SessionID)
+            .SqlParaAdd("@OutputName", JS_OutputName)
+            ' The report opens only if the print procedure succeeds.
+            If .ExecNonTrans() Then FR.FR_MenuFR.ReportShow(New JS_ParaFR With {.ReportID = "MZ12", .CanPrt = True, .IsFooterPrt = True})
+        End With
     End Sub
     Sub ItemLoad()
         Dim Row = ListPosition()
