@@ -938,4 +938,24 @@ Public Class IMTests
         Dim fixedPart = first.Length - first.Reverse().TakeWhile(Function(c) Char.IsDigit(c)).Count()
         Assert.Equal(first.Substring(0, fixedPart) & (CLng(first.Substring(fixedPart)) + 1).ToString(New String("0"c, first.Length - fixedPart)), number())
     End Sub
+
+    ' IML's Print previews the sheet in focus: its store above its item's and its item group's limits.
+    <Fact>
+    Public Sub SafetyStock_PrintsTheSheetsItemAndGroupLimits()
+        Clear()
+        Exec("DELETE FROM IM_tblSafetyStockItem WHERE MRowID = 'T9MSS'")
+        Exec("INSERT IGNORE INTO CL_tblItemGrp (ItemGrpID, ItemGrpName1) VALUES ('T9MSG', 'Nhóm hạn mức')")
+        Exec("REPLACE INTO IM_tblSafetyStock (MRowID, MenuID, StoreID, BranchID, Date1, Date2, Memo1) VALUES ('T9MSS', 'IML', '" & S1 & "', '" & JS_BranchID & "', CURDATE(), CURDATE(), 'Hạn mức in')")
+        Exec("INSERT INTO IM_tblSafetyStockItem (MRowID, ItemID, UMID, MinQty, MaxQty) VALUES ('T9MSS', '" & Item & "', 'KG', 10, 12)")
+        Exec("INSERT INTO IM_tblSafetyStockItem (MRowID, ItemGrpID, UMID, MinQty, MaxQty) VALUES ('T9MSS', 'T9MSG', 'KG', 100, 120)")
+        Dim screen = Session.Open("IML")
+        Dim list = Session.Find(Of GridView)(screen, "dgvList")
+        list.FocusedRowHandle = Enumerable.Range(0, list.RowCount).Single(Function(i) CStr(list.GetRowCellValue(i, "MRowID")) = "T9MSS")
+        Application.DoEvents()
+        Session.Press(Session.Find(Of Control)(screen, "JS_ActionBar1"), "btnPrint")
+        Dim shown = Session.Printed(screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Last())
+        Assert.Contains(shown, Function(t) t.StartsWith("Kho: Kho một "))
+        Assert.Contains(shown, Function(t) t.StartsWith(Item & " Hàng chuyển thử   KG 10 12"))
+        Assert.Contains(shown, Function(t) t.StartsWith("T9MSG Nhóm hạn mức   KG 100 120"))
+    End Sub
 End Class

@@ -80,4 +80,17 @@ BEGIN
         'WHERE e.MRowID IN (SELECT s.MRowID FROM CZ_tblSelectedList s WHERE s.SessionID = ?) OR e.MRowID = ? ORDER BY e.DocumentID, i.iRow'), SessionID);
 END //
 
+-- Safety-stock sheets (IML): z<OutputName>_IM_tmpSafetyStock, the sheet's store and dates above its item lines, then its item groups' lines.
+CREATE PROCEDURE IM_prtSafetyStock(IN SessionID VARCHAR(20), IN OutputName VARCHAR(100))
+BEGIN
+    CALL IM_spPrt_Make(OutputName, 'IM_tmpSafetyStock', CONCAT('SELECT f.MRowID, f.StoreID, IFNULL(s.StoreName1, '''') AS StoreName1, f.BranchID, ',
+        'f.Date1, f.Date2, f.Memo1, IF(i.ItemID = '''', i.ItemGrpID, i.ItemID) AS ItemID, ',
+        'IFNULL(IF(i.ItemID = '''', g.ItemGrpName1, c.ItemName1), '''') AS ItemName1, i.ColorID, i.SizeID, i.UMID, i.MinQty, i.MaxQty, i.MinAmt, i.MaxAmt ',
+        'FROM IM_tblSafetyStock f JOIN IM_tblSafetyStockItem i ON i.MRowID = f.MRowID AND i.SessionID = '''' ',
+        'LEFT JOIN CL_tblStoreList s ON s.StoreID = f.StoreID LEFT JOIN CL_tblItemList c ON c.ItemID = i.ItemID ',
+        'LEFT JOIN CL_tblItemGrp g ON g.ItemGrpID = i.ItemGrpID ',
+        'WHERE f.MRowID IN (SELECT x.MRowID FROM CZ_tblSelectedList x WHERE x.SessionID = ?) OR f.MRowID = ? ',
+        'ORDER BY f.Date1, f.StoreID, i.ItemID = '''', i.ItemID, i.ItemGrpID'), SessionID);
+END //
+
 DELIMITER ;

@@ -168,6 +168,16 @@ Public Class IM_clsSafetyStock
     End Function
 
     Public Sub ListPrint()
+        With JS_SVR
+            .SqlCmdType = CommandType.StoredProcedure
+            .SqlText = "IM_prtSafetyStock"
+            .SqlParaClear()
+            .SqlParaAdd("@SessionID", SessionID)
+            .SqlParaAdd("@OutputName", JS_OutputName)
+            ' The report is only shown when the print procedure succeeds.
+            If Not .ExecNonTrans() Then Exit Sub
+        End With
+        FR.FR_MenuFR.ReportShow(New JS_ParaFR With {.ReportID = MenuID})
     End Sub
 
 #Region "Item"
