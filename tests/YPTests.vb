@@ -620,4 +620,39 @@ Public Class YPTests
         End Using
         Assert.Empty(failed)
     End Sub
+
+    ' YPWP's and YPCR's Print preview the sheet in focus: a price sheet's line, not another sheet's, and a rate sheet's worker under
+    ' its department.
+    <Fact>
+    Public Sub WageSheets_PrintTheLinesOfTheSheetInFocus()
+        Plant()
+        Dim clear = Sub()
+                        For Each t In {"YP_tblWagePriceItem", "YP_tblWagePrice", "YP_tblWageRateDetail", "YP_tblWageRate"}
+                            Exec("DELETE FROM " & t & " WHERE MRowID LIKE 'YPT66%'")
+                        Next
+                    End Sub
+        clear()
+        ' The sheets' lists open on those the user made.
+        Exec("INSERT INTO YP_tblWagePrice (MRowID, TransID, ApplyDate, CreatorID) VALUES ('YPT66P1', 'YPW', CURDATE(), '" & JS_LoginID & "'), ('YPT66P2', 'YPW', CURDATE(), '" & JS_LoginID & "')")
+        Exec("INSERT INTO YP_tblWagePriceItem (RowID, MRowID, ModelID, MachineID, StepID, PriceStd) VALUES ('YPT66P11', 'YPT66P1', 'YPMOD', 'YPMAC1', 'YPS1', 25), " &
+             "('YPT66P21', 'YPT66P2', 'YPMOD', 'YPMAC1', 'YPS2', 30)")
+        Exec("INSERT INTO YP_tblWageRate (MRowID, TransID, DepartID, ApplyDate, CreatorID) VALUES ('YPT66R', 'YPC', 'YPD1', CURDATE(), '" & JS_LoginID & "')")
+        Exec("INSERT INTO YP_tblWageRateDetail (RowID, MRowID, EmpRowID, EmpRate) VALUES ('YPT66R1', 'YPT66R', 'YPER1', 1.25)")
+        Dim printed = Function(code As String, sheet As String)
+                          Dim screen = Session.Open(code)
+                          Dim list = Session.Find(Of GridView)(screen, "dgvList")
+                          list.FocusedRowHandle = Enumerable.Range(0, list.RowCount).Single(Function(i) CStr(list.GetRowCellValue(i, "MRowID")) = sheet)
+                          Application.DoEvents()
+                          Session.Press(Session.Find(Of Control)(screen, "JS_ActionBar1"), "btnPrint")
+                          Return Session.Printed(screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Last())
+                      End Function
+        Try
+            Dim prices = printed("YPWP", "YPT66P1")
+            Assert.Contains(prices, Function(t) t.Contains(" YPMOD YPMAC1 Máy sợi 1   YPS1  25"))
+            Assert.DoesNotContain(prices, Function(t) t.Contains("YPS2"))
+            Assert.Contains(printed("YPCR", "YPT66R"), Function(t) t.StartsWith("YPD1 Xưởng sợi thử ") AndAlso t.Contains(" YPE1 Công nhân thử 1.25"))
+        Finally
+            clear()
+        End Try
+    End Sub
 End Class

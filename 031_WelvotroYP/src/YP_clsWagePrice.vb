@@ -167,6 +167,7 @@ Public Class YP_clsWagePrice
 
     '출력
     Public Sub ListPrint()
+        FR.FR_MenuFR.ReportShow(New JS_ParaFR With {.ReportID = MenuID, .SessionID = SessionID})
     End Sub
 
     '#######################################################################################

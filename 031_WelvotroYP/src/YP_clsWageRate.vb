@@ -171,7 +171,7 @@ Public Class YP_clsWageRate
     End Function
 
     Public Sub ListPrint()
-
+        FR.FR_MenuFR.ReportShow(New JS_ParaFR With {.ReportID = MenuID, .SessionID = SessionID})
     End Sub
 
     Public Sub DetailLoad(isTemp As Boolean)

@@ -201,6 +201,26 @@ CALL YP_spRowsPrint('YPVW5', N'Phiếu cân xe ra', 'SELECT * FROM [z@OutputName
 UPDATE FR_tblFastReport f SET f.MRowID = IF(f.ReportID = 'YPVW4', '201007160844040C52F2', '201007161427A288E624') WHERE f.MRowID IN ('FRYPVW401', 'FRYPVW501');
 UPDATE FR_tblFastReportSQL q SET q.MRowID = IF(q.MRowID = 'FRYPVW401', '201007160844040C52F2', '201007161427A288E624') WHERE q.MRowID IN ('FRYPVW401', 'FRYPVW501');
 
+-- The wage price and rate sheets' prints (YP?P, YP?R: YP_clsWagePrice's and YP_clsWageRate's ListPrint), the lines of the sheets that
+-- the print's selection (CZ_tblSelectedList under @SessionID) names, in the columns of the prices and rates in force (35, 34).
+SET @PriceSheet = 'SELECT w.ApplyDate, d.ModelID, d.MachineID, IFNULL(c.MachineName1, '''') AS MachineName1, d.KindID, d.ItemID, d.StepID, d.UMID, d.PriceStd, d.PriceRate, d.PriceOver FROM YP_tblWagePrice w JOIN CZ_tblSelectedList s ON s.SessionID = @SessionID AND s.MRowID = w.MRowID JOIN YP_tblWagePriceItem d ON d.MRowID = w.MRowID LEFT JOIN EM_tblMachine c ON c.MachineID = d.MachineID ORDER BY w.ApplyDate, d.ModelID, d.ProdLineID, d.MachineID, d.ItemID, d.StepID';
+SET @RateSheet = 'SELECT w.DepartID, IFNULL(o.ObjectName1, '''') AS DepartName, w.ApplyDate, d.ModelID, d.ProdLineID, d.MachineID, d.KindID, IFNULL(e.EmpID, '''') AS EmpID, IFNULL(e.EmpName, '''') AS EmpName, d.EmpRate FROM YP_tblWageRate w JOIN CZ_tblSelectedList s ON s.SessionID = @SessionID AND s.MRowID = w.MRowID JOIN YP_tblWageRateDetail d ON d.MRowID = w.MRowID LEFT JOIN CL_tblObjectList o ON o.ObjectID = w.DepartID LEFT JOIN HR_tblEmpList e ON e.EmpRowID = d.EmpRowID ORDER BY w.ApplyDate, w.DepartID, d.ModelID, d.ProdLineID, d.MachineID, e.EmpID';
+CALL YP_spRowsPrint('YPYP', N'Bảng giá lương', @PriceSheet, @Price);
+CALL YP_spRowsPrint('YPWP', N'Bảng giá lương', @PriceSheet, @Price);
+CALL YP_spRowsPrint('YPCP', N'Bảng giá lương', @PriceSheet, @Price);
+CALL YP_spRowsPrint('YPFP', N'Bảng giá lương', @PriceSheet, @Price);
+CALL YP_spRowsPrint('YPMP', N'Bảng giá lương', @PriceSheet, @Price);
+CALL YP_spRowsPrint('YPSP', N'Bảng giá lương', @PriceSheet, @Price);
+CALL YP_spRowsPrint('YPEP', N'Bảng giá lương', @PriceSheet, @Price);
+CALL YP_spRowsPrint('YPPP', N'Bảng giá lương', @PriceSheet, @Price);
+CALL YP_spRowsPrint('YPRP', N'Bảng giá lương', @PriceSheet, @Price);
+CALL YP_spRowsPrint('YPYR', N'Hệ số tính lương', @RateSheet, @Rate);
+CALL YP_spRowsPrint('YPCR', N'Hệ số tính lương', @RateSheet, @Rate);
+CALL YP_spRowsPrint('YPFR', N'Hệ số tính lương', @RateSheet, @Rate);
+CALL YP_spRowsPrint('YPMR', N'Hệ số tính lương', @RateSheet, @Rate);
+CALL YP_spRowsPrint('YPSR', N'Hệ số tính lương', @RateSheet, @Rate);
+CALL YP_spRowsPrint('YPRR', N'Hệ số tính lương', @RateSheet, @Rate);
+
 DROP PROCEDURE YP_spRowsPrint;
 DROP PROCEDURE YP_spRowsPrint2;
 DROP FUNCTION YP_fnRowsBand;
