@@ -368,7 +368,7 @@ Public Class DMTests
         screen.Close()
     End Sub
 
-    ' DMI's status button shows the run focused in its list in the status panel, whose Close closes the run.
+    ' DMI's status button shows the run focused in its list in the status panel, whose Close closes the run: Edit then refuses it.
     <Fact>
     Public Sub InterestRunShowsInTheStatusPanel()
         Exec("DELETE FROM DM_tblInterest WHERE MRowID = 'T7I'")
@@ -382,6 +382,8 @@ Public Class DMTests
         Assert.Equal({"T7I", "ADMIN"}, {Session.Find(Of Control)(bar, "txtDocumentID").Text, Session.Find(Of Control)(bar, "txtCreatorID").Text})
         Session.Press(bar, "btnCL")
         Assert.Equal({"2"}, Rows("SELECT iClosed FROM DM_tblInterest WHERE MRowID = 'T7I'"))
+        Session.Press(screen, "btnEdit")
+        Assert.Equal(1, CType(screen, JS_Form).iStatus)
         screen.Close()
     End Sub
 

@@ -8,6 +8,7 @@ CREATE TABLE DM_tblInterest (
     DebtAcctID  VARCHAR(50)   NOT NULL DEFAULT '',
     Date1       DATE          NULL,
     Date2       DATE          NULL,
+    DocumentDate DATE         AS (Date1) VIRTUAL, -- the run's date, as AP_spActionBarGet reads a document's (and DM_frmInterest gives its action bar)
     Memo1       VARCHAR(250)  NOT NULL DEFAULT '',
     Memo2       VARCHAR(250)  NOT NULL DEFAULT '',
     EarlyRate   DECIMAL(18,4) NOT NULL DEFAULT 0,
