@@ -387,30 +387,38 @@ Public Class DMTests
         screen.Close()
     End Sub
 
-    ' A cash receipt (CR) of 5,000,000 on the receivable 131T7 of a 7,700,000 sale: the account names no currency, the receipt's line
-    ' is in VND as the sale's, so DM71 shows T7O once, with the sale, the receipt and the 2,700,000 left.
-    <Fact>
-    Public Sub ReceiptOnAReceivableShowsInTheObjectTrial()
-        Clear()
+    ' Types a cash receipt (CR) of T7O into 111T7 on the CR screen, its second line a credit on the receivable 131T7 (on document debtID,
+    ' as the line's debt picker leaves it).
+    Private Shared Sub Receipt(amount As Decimal, Optional debtID As String = "")
         Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount, OrglID) VALUES ('111T7', 'Tiền mặt thử', 1, 'VND')")
         Exec("INSERT IGNORE INTO CL_tblPRTypeList (PRTypeID, PRTypeName1, iPRType) VALUES ('T7R', 'Thu thử', 1)")
-        Exec("INSERT INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, TransID, BranchID) VALUES ('T7G', 'T7G', CURDATE(), 'GJ', '" & JS_BranchID & "')")
-        Exec("INSERT INTO GA_tblEntryDetail (RowID, MRowID, AccountID, Debit, OrglID, DebtObjID, iRow) VALUES ('T7G1', 'T7G', '131T7', 7700000, 'VND', 'T7O', 1)")
         JS_dtAcct = Nothing
         Dim screen = Session.Open("CR")
         Session.Press(screen, "btnAdd")
         Session.Enter(screen, "cmbObjectID", "T7O")
         Session.Enter(screen, "cmbCashAcctID", "111T7")
         Session.Enter(screen, "cmbPRTypeID", "T7R")
-        Session.Enter(screen, "nudOrglAmt", 5000000D)
+        Session.Enter(screen, "nudOrglAmt", amount)
         GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(screen, {New KeyEventArgs(Keys.F8)})
         Dim lines = Session.Find(Of GridView)(screen, "dgvDetail")
         lines.SetRowCellValue(1, "AccountID", "131T7")
-        lines.SetRowCellValue(1, "Credit", 5000000D)
+        lines.SetRowCellValue(1, "Credit", amount)
+        If debtID <> "" Then lines.GetDataRow(1)("DebtID") = debtID
         Using Session.Answer(DialogResult.Cancel)
             Session.Press(screen, "btnSave")
         End Using
-        screen = Session.Open("DM71")
+        screen.Close()
+    End Sub
+
+    ' A cash receipt (CR) of 5,000,000 on the receivable 131T7 of a 7,700,000 sale: the account names no currency, the receipt's line
+    ' is in VND as the sale's, so DM71 shows T7O once, with the sale, the receipt and the 2,700,000 left.
+    <Fact>
+    Public Sub ReceiptOnAReceivableShowsInTheObjectTrial()
+        Clear()
+        Exec("INSERT INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, TransID, BranchID) VALUES ('T7G', 'T7G', CURDATE(), 'GJ', '" & JS_BranchID & "')")
+        Exec("INSERT INTO GA_tblEntryDetail (RowID, MRowID, AccountID, Debit, OrglID, DebtObjID, iRow) VALUES ('T7G1', 'T7G', '131T7', 7700000, 'VND', 'T7O', 1)")
+        Receipt(5000000D)
+        Dim screen = Session.Open("DM71")
         Session.Find(Of AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date1 = Today.AddDays(-10)
         Session.Find(Of AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date2 = Today
         Session.Find(Of AP_ucPrintListed)(screen, "AP_AcctListed1").Text = "131T7"
@@ -418,6 +426,29 @@ Public Class DMTests
         Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
         Assert.Equal({"T7O VND 7700000.0000 5000000.0000 2700000.0000"}, Enumerable.Range(0, grid.RowCount).Select(Function(i) String.Join(" ",
             {"ObjectID", "OrglID", "BaseDebB", "BaseCrdB", "BaseDebC"}.Select(Function(c) grid.GetRowCellValue(i, c).ToString()))).ToArray())
+        screen.Close()
+    End Sub
+
+    ' A VND note of 466,400 (its line as posting writes it, the VND amount also as its original amount) paid by two receipts typed on
+    ' CR (whose VND lines carry no original amount) is settled in both columns: the CR's debt picker no longer offers it, DM17 no
+    ' longer prints it.
+    <Fact>
+    Public Sub NotePaidByTwoTypedReceiptsLeavesNoBalance()
+        Clear()
+        Exec("INSERT INTO DM_tblDebtList (DebtID, RefID, DebtDate, DebtAcctID, DebtObjID, OrglID, BranchID) VALUES ('T7N', 'T7N', CURDATE(), '131T7', 'T7O', 'VND', '" & JS_BranchID & "')")
+        Exec("INSERT INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, TransID, BranchID) VALUES ('T7N', 'T7N', CURDATE(), 'SI', '" & JS_BranchID & "')")
+        Exec("INSERT INTO GA_tblEntryDetail (RowID, MRowID, AccountID, Debit, OrglAmt, OrglID, DebtObjID, DebtID, iRow) VALUES ('T7N1', 'T7N', '131T7', 466400, 466400, 'VND', 'T7O', 'T7N', 1)")
+        Receipt(200000D, "T7N")
+        Receipt(266400D, "T7N")
+        Dim picker As New AP_clsDebtBal With {.TransID = "CR", .BranchID = JS_BranchID, .iData = 1, .DebtObjID = "T7O", .DebtAcctID = "%"}
+        picker.DataCalc2()
+        picker.DataLoad()
+        Assert.Equal({"0 0"}, Rows("SELECT CONCAT(CAST(BaseBal AS SIGNED), ' ', CAST(OrglBal AS SIGNED)) FROM DM_tblDebtBal WHERE DebtID = 'T7N'"))
+        Assert.Empty(picker.ListData.Select("DebtID = 'T7N'"))
+        Dim screen = Session.Open("DM17")
+        Session.Find(Of AP_ucPrintListed)(screen, "AP_AcctListed1").Text = "131T7"
+        Session.Press(screen, "btnGrid")
+        Assert.Equal(0, Session.Find(Of GridView)(screen, "dgbGrid").RowCount)
         screen.Close()
     End Sub
 

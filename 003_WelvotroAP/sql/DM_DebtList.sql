@@ -1,5 +1,6 @@
 -- Debt documents (AP_frmDebtAdd, DM_clsDebtList) and their balances (AP_clsDebtBal): a balance is the sum of the journal lines
--- (GA_tblEntryDetail) that carry the document's DebtID, debit positive, as DM_spDebtBal_Calc1/Calc2 store it in DM_tblDebtBal.
+-- (GA_tblEntryDetail) that carry the document's DebtID, debit positive, as DM_spDebtBal_Calc1/Calc2 store it in DM_tblDebtBal; a VND
+-- line counts its VND amount in both columns, whatever original amount it carries (the journal screens leave it 0, posting writes it).
 -- MRowID (the DebtID), Memo1 (the remark) and iApp are what the entry map's readers (AP_tblEntryMap 'DM') read of a document table.
 
 CREATE TABLE DM_tblDebtList (
@@ -81,7 +82,7 @@ END //
 CREATE PROCEDURE DM_spDebtBal_Calc1(IN DebtID VARCHAR(50))
 BEGIN
     REPLACE INTO DM_tblDebtBal (DebtID, BaseBal, OrglBal)
-    SELECT l.DebtID, IFNULL(SUM(d.Debit - d.Credit), 0), IFNULL(SUM(SIGN(d.Debit - d.Credit) * d.OrglAmt), 0)
+    SELECT l.DebtID, IFNULL(SUM(d.Debit - d.Credit), 0), IFNULL(SUM(IF(d.OrglID = 'VND', d.Debit - d.Credit, SIGN(d.Debit - d.Credit) * d.OrglAmt)), 0)
       FROM DM_tblDebtList l
       LEFT JOIN GA_tblEntryDetail d ON d.DebtID = l.DebtID AND d.SessionID = '' AND d.MRowID <> ''
      WHERE l.DebtID = DebtID OR l.RefID = DebtID
@@ -92,7 +93,7 @@ END //
 CREATE PROCEDURE DM_spDebtBal_Calc2(IN BranchID VARCHAR(10), IN DebtObjID VARCHAR(50), IN DebtAcctID VARCHAR(50))
 BEGIN
     REPLACE INTO DM_tblDebtBal (DebtID, BaseBal, OrglBal)
-    SELECT l.DebtID, IFNULL(SUM(d.Debit - d.Credit), 0), IFNULL(SUM(SIGN(d.Debit - d.Credit) * d.OrglAmt), 0)
+    SELECT l.DebtID, IFNULL(SUM(d.Debit - d.Credit), 0), IFNULL(SUM(IF(d.OrglID = 'VND', d.Debit - d.Credit, SIGN(d.Debit - d.Credit) * d.OrglAmt)), 0)
       FROM DM_tblDebtList l
       LEFT JOIN GA_tblEntryDetail d ON d.DebtID = l.DebtID AND d.SessionID = '' AND d.MRowID <> ''
      WHERE (IFNULL(BranchID, '') IN ('', '%') OR l.BranchID = BranchID)

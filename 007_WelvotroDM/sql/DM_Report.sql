@@ -8,7 +8,7 @@
 DELIMITER //
 
 -- The lines up to Date2 on debt accounts (iAccount 3) that pass the filters, in the session table DM_tmpLine; the line's object is its debt object, else the
--- voucher's.
+-- voucher's; a VND line's original amount is its VND amount, as DM_spDebtBal_Calc1 reads it.
 CREATE PROCEDURE DM_spReport_Line(IN SessionID VARCHAR(50), IN Date2 DATE, IN AccountID VARCHAR(50), IN ObjGrpID VARCHAR(50),
     IN ObjectID VARCHAR(50), IN ListID VARCHAR(20), IN iData TINYINT, IN IsBranch BOOLEAN)
 BEGIN
@@ -19,7 +19,8 @@ BEGIN
     CREATE TEMPORARY TABLE DM_tmpLine AS
     SELECT e.MRowID, d.RowID, e.TransID, e.DocumentID, e.DocumentDate, e.Memo1, e.BranchID, d.AccountID,
            IF(d.DebtObjID = '', e.ObjectID, d.DebtObjID) AS ObjectID, d.DebtID, d.Debit, d.Credit,
-           IF(d.Debit > 0, d.OrglAmt, 0) AS OrglDeb, IF(d.Credit > 0, d.OrglAmt, 0) AS OrglCrd, d.OrglID, d.OrglRate, d.Remark1,
+           IF(d.OrglID = 'VND', d.Debit, IF(d.Debit > 0, d.OrglAmt, 0)) AS OrglDeb, IF(d.OrglID = 'VND', d.Credit, IF(d.Credit > 0, d.OrglAmt, 0)) AS OrglCrd,
+           d.OrglID, d.OrglRate, d.Remark1,
            IFNULL((SELECT GROUP_CONCAT(DISTINCT o.AccountID) FROM GA_tblEntryDetail o
                     WHERE o.MRowID = d.MRowID AND o.SessionID = '' AND o.OffsetID = d.OffsetID AND o.RowID <> d.RowID
                       AND SIGN(o.Debit - o.Credit) = SIGN(d.Credit - d.Debit)), '') AS OffAcctID, d.iRow
