@@ -214,6 +214,30 @@ Public Class BMTests
         Assert.Equal("6427/DA1:500/100/400", String.Join(" ", rows.Rows.Cast(Of DataRow).Select(Function(r) r("AcctID") & "/" & r("ProjID") & ":" & CDec(r("BudgetAmt")).ToString("0") & "/" & CDec(r("ActualAmt")).ToString("0") & "/" & CDec(r("RemainAmt")).ToString("0"))))
     End Sub
 
+    ' BM65 after MZ93: the production closing that moves the period's 1,690,000 on 6211 to 1541 leaves it the plan's actual, as MZ92
+    ' leaves it out of the real cost.
+    <Fact>
+    Public Sub CostActualKeepsWhatTheProductionClosingMoves()
+        Exec("DELETE FROM BM_tblCostDetail") : Exec("DELETE FROM BM_tblCost")
+        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1) VALUES ('1541', 'Chi phí SXKD dở dang'), ('6211', 'Chi phí NVL trực tiếp')")
+        JS_dtAcct = Nothing
+        Exec("INSERT INTO BM_tblCost (MRowID, BranchID, PeriodID) VALUES ('BMT2', 'CN01', '" & JS_PeriodID & "')")
+        Exec("INSERT INTO BM_tblCostDetail (MRowID, AcctID, BudgetAmt) VALUES ('BMT2', '6211', 2000000)")
+        Exec("INSERT INTO GA_tblEntry (MRowID, DocumentDate, BranchID) SELECT 'BMG3', p.Date1, 'CN01' FROM AD_tblPeriodList p WHERE p.PeriodID = '" & JS_PeriodID & "'")
+        Exec("INSERT INTO GA_tblEntryDetail (RowID, MRowID, AccountID, JobID, Debit) VALUES ('BMG6', 'BMG3', '6211', 'BMJ', 1690000)")
+        Dim closing = Session.Open("MZ93")
+        Session.Enter(closing, "cmb154", "1541")
+        Session.Enter(closing, "txtDocumentID", "BMSX")
+        Session.Press(closing, "btnAdd")
+        Session.Press(closing, "btnSave")
+        Dim screen = Session.Open("BM65")
+        Session.Enter(screen, "cmbPeriodID1", JS_PeriodID)
+        Session.Enter(screen, "cmbPeriodID2", JS_PeriodID)
+        Session.Press(screen, "btnGrid")
+        Dim rows = CType(Session.Find(Of DevExpress.XtraPivotGrid.PivotGridControl)(screen, "PivotGridControl1").DataSource, DataTable)
+        Assert.Equal(1690000D, rows.Select("AcctID = '6211'").Sum(Function(r) CDec(r("ActualAmt"))))
+    End Sub
+
     ' Presses the plan's Get in its tools, ticks the code in the picker that opens and takes it.
     Private Shared Sub GetTicked(screen As Form, code As String)
         Dim timer As New Timer With {.Interval = 100}

@@ -188,7 +188,8 @@ BEGIN
 END //
 
 -- The cost plans against the costs entered: the debits less the credits of the plans' accounts, by period, account, project,
--- job and cost item (the period's closing entries, those with a line on 911, left out); the projects and jobs picked keep only their lines.
+-- job and cost item, leaving out the period's closing entries (those with a line on 911) and its production closings (MZ93's and
+-- MZ94's, as MZ92 does); the projects and jobs picked keep only their lines.
 CREATE PROCEDURE BM_rptCostActual(IN SessionID VARCHAR(50), IN PeriodID1 VARCHAR(10), IN PeriodID2 VARCHAR(10), IN ProjID VARCHAR(50),
     IN JobID VARCHAR(50), IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN UserID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
@@ -203,7 +204,7 @@ BEGIN
             SELECT e.PeriodID, IF(IsBranch, e.BranchID, ''), e.AccountID, e.ProjID, e.JobID, e.CostID, 0, e.Debit - e.Credit
               FROM (SELECT BM_fnPeriodOf(g.DocumentDate) AS PeriodID, g.BranchID, ed.AccountID, ed.ProjID, ed.JobID, ed.CostID, ed.Debit, ed.Credit
                       FROM GA_tblEntry g JOIN GA_tblEntryDetail ed ON ed.MRowID = g.MRowID AND ed.SessionID = ''
-                     WHERE ed.AccountID IN (SELECT cd.AcctID FROM BM_tblCostDetail cd WHERE cd.SessionID = '')
+                     WHERE ed.AccountID IN (SELECT cd.AcctID FROM BM_tblCostDetail cd WHERE cd.SessionID = '') AND g.SysID NOT IN ('SX', 'MZ94')
                        AND NOT EXISTS (SELECT 1 FROM GA_tblEntryDetail c WHERE c.MRowID = g.MRowID AND c.SessionID = '' AND c.AccountID LIKE '911%')) e
              WHERE BM_fnInReport(SessionID, PeriodID1, PeriodID2, e.BranchID, e.PeriodID)) y
       LEFT JOIN CL_tblAccountList a ON a.AccountID = y.AcctID
