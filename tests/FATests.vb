@@ -458,13 +458,12 @@ Public Class FATests
         Assert.Equal("3000000 1000000 2000000 1000000", String.Join(" ", {"FaAmt", "DepAmt", "GrossAmt", "BaseAmtBefVat"}.Select(Function(c) CDec(sold.Rows(0)(c)).ToString("0"))))
     End Sub
 
-    ' FT: a vendor entered fills the debtor, its currency, rate, payment term and payable account; a line of the card returned at
-    ' 2,000,000 with 10% input VAT saves, and the screen reloads the voucher with its line.
-    <Fact>
-    Public Sub Return_SendsAnAssetBackToItsVendor_SavesAndReloads()
+    ' FT or FN with a vendor entered (which fills the debtor, its currency, rate, payment term and payable account) and a line of the
+    ' card at 2,000,000 with 10% input VAT, saved.
+    Private Shared Function WithVendor(code As String, assetID As String) As Form
         SaleRows()
-        PlacedCard("TFT1", "TFT-01")
-        Dim screen = Session.Open("FT")
+        PlacedCard("T" & assetID.Replace("-", ""), assetID)
+        Dim screen = Session.Open(code)
         Session.Press(screen, "btnAdd")
         Session.Enter(screen, "cmbBranchID", "CN01")
         Session.Enter(screen, "cmbiData", "1")
@@ -473,19 +472,43 @@ Public Class FATests
         For Each acct In {"cmbVatAcctID 33311", "cmbTaxImpAcctID 33331", "cmbVatImpAcctID 333121", "cmbEcsAcctID 33321"}
             Session.Enter(screen, acct.Split(" "c)(0), acct.Split(" "c)(1))
         Next
-        Session.Enter(screen, "txtMemo1", "Trả lại thử")
+        Session.Enter(screen, "txtMemo1", "Thử " & code)
         Dim grid = Session.Find(Of GridView)(screen, "dgvDetail")
         grid.GetType().GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(grid, {EventArgs.Empty})
-        grid.SetRowCellValue(0, "AssetID", "TFT-01")
+        grid.SetRowCellValue(0, "AssetID", assetID)
         grid.SetRowCellValue(0, "InvQty", 1) : grid.SetRowCellValue(0, "CostUnit", 2000000) : grid.SetRowCellValue(0, "VatID", "TFA10I")
         Using Session.Answer(DialogResult.OK)
             Session.Press(screen, "btnSave")
         End Using
+        Return screen
+    End Function
+
+    ' FT: the voucher saves, and the screen reloads it with its line.
+    <Fact>
+    Public Sub Return_SendsAnAssetBackToItsVendor_SavesAndReloads()
+        Dim screen = WithVendor("FT", "TFT-01")
+        Dim grid = Session.Find(Of GridView)(screen, "dgvDetail")
         ' Its journal: a purchase the other way round, the vendor against the asset's cost and the VAT.
         Assert.Equal({"2113 0 2000000", "33311 0 200000", "331 2200000 0"}, Ledger(Session.Find(Of Control)(screen, "txtMRowID").Text))
         Dim saved = Query("SELECT CONCAT(LEFT(e.DocumentID, 2), ' ', e.ObjectID, ' ', f.DebtAcctID, ' ', e.OrglID, ' ', ROUND(e.OrglRate)) FROM GA_tblEntry e JOIN FA_tblEntry f ON f.MRowID = e.MRowID WHERE e.MRowID = '" & Session.Find(Of Control)(screen, "txtMRowID").Text & "'")
         Assert.Equal("FT TFANCC 331 VND 1: TFT-01 2000000 2200000", saved.Rows(0)(0) & ":" & String.Concat(Enumerable.Range(0, grid.RowCount).
             Select(Function(i) " " & grid.GetRowCellValue(i, "AssetID") & " " & CDec(grid.GetRowCellValue(i, "BaseAmt")).ToString("0") & " " & CDec(grid.GetRowCellValue(i, "BaseAmtAftVat")).ToString("0"))))
         screen.Close()
+    End Sub
+
+    ' FN on credit: its payable (2,200,000 on 331) is on the voucher's own debt document, so DM36 (payables by document) lists it.
+    <Fact>
+    Public Sub Purchase_OnCredit_ShowsInThePayablesByDocument()
+        Dim screen = WithVendor("FN", "TFN-01")
+        Dim number = CStr(Query("SELECT DocumentID FROM GA_tblEntry WHERE MRowID = '" & Session.Find(Of Control)(screen, "txtMRowID").Text & "'").Rows(0)(0))
+        screen.Close()
+        Dim report = Session.Open("DM36")
+        Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(report, "AP_PeriodDate1").Date1 = #1/1/2000#
+        Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(report, "AP_PeriodDate1").Date2 = #12/31/2099#
+        Session.Find(Of Welvotro.AP.AP_ucPrintListed)(report, "AP_AcctListed1").Text = "331"
+        Session.Press(report, "btnGrid")
+        Dim grid = Session.Find(Of GridView)(report, "dgbGrid")
+        Assert.Contains(number & " TFANCC 2200000.0000", Enumerable.Range(0, grid.RowCount).Select(Function(i) String.Join(" ", {"RefID", "ObjectID", "BaseCrdC"}.Select(Function(c) grid.GetRowCellValue(i, c).ToString()))))
+        report.Close()
     End Sub
 End Class

@@ -144,7 +144,8 @@ END //
 
 -- The voucher's journal lines (GA_tblEntryDetail, SessionID ''), which GA's reports and the voucher print (GJ1) read, written from
 -- FA's lines and the accounts they carry in place of the ones before; each asset line is one offset, debit positive:
--- FN the asset's cost (FaAcctID) and its VAT against the vendor (DebtAcctID), the import and excise taxes (TaxImpAcctID, EcsAcctID)
+-- FN the asset's cost (FaAcctID) and its VAT against the vendor (DebtAcctID, on FN's own debt document as GA_spEntryPost_Debt makes a
+-- posted voucher's), the import and excise taxes (TaxImpAcctID, EcsAcctID)
 -- and, for an import, the VAT against VatImpAcctID; FT the same the other way round; FS the depreciation (DepAcctID) and what is
 -- left (OffAcctID) against the cost, the customer against the sale (SaleAcctID) and its VAT; the depreciation run (FP, SysID Dep)
 -- OffFaAcctID against OffDepAcctID; an adjustment or opening balance (FA, FB) the cost against OffFaAcctID and OffDepAcctID against
@@ -152,8 +153,8 @@ END //
 CREATE PROCEDURE FA_pEntry_Post(IN MRowID VARCHAR(20))
 BEGIN
     DELETE g FROM GA_tblEntryDetail g WHERE g.MRowID = MRowID AND g.SessionID = '';
-    INSERT INTO GA_tblEntryDetail (RowID, MRowID, SessionID, AccountID, Debit, Credit, OrglAmt, DebtObjID, OrglID, OrglRate, ProjID, JobID,
-        CostID, Remark1, OffsetID, VatID, VatAcctID, BaseAmtBefVat, BaseAmtVat, iRow)
+    INSERT INTO GA_tblEntryDetail (RowID, MRowID, SessionID, AccountID, Debit, Credit, OrglAmt, DebtObjID, DebtID, OrglID, OrglRate, ProjID,
+        JobID, CostID, Remark1, OffsetID, VatID, VatAcctID, BaseAmtBefVat, BaseAmtVat, iRow)
     WITH x AS (
         SELECT d.*, IFNULL(a.FaAcctID, '') AS FaAcctID, IFNULL(a.DepAcctID, '') AS DepAcctID, f.DebtObjID, f.DebtAcctID,
                f.VatAcctID, f.TaxImpAcctID, f.VatImpAcctID, f.EcsAcctID, f.IsImport, IF(e.TransID = 'FT', -1, 1) AS s,
@@ -188,19 +189,22 @@ BEGIN
                   IF(p.Remark1 <> '', p.Remark1, e.Memo1), '', '', 0, 0
           FROM GA_tblEntry e JOIN FA_tblPreCostAllo l ON l.MRowID = e.MRowID JOIN FA_tblPreCostList p ON p.RowID = l.PreRowID
           JOIN (SELECT 1 AS k UNION ALL SELECT 2) k WHERE e.MRowID = MRowID)
-    SELECT FA_fnNewID(), e.MRowID, '', j.AccountID, GREATEST(j.Amt, 0), GREATEST(-j.Amt, 0), ABS(j.OrglAmt), j.DebtObjID, e.OrglID, e.OrglRate,
+    SELECT FA_fnNewID(), e.MRowID, '', j.AccountID, GREATEST(j.Amt, 0), GREATEST(-j.Amt, 0), ABS(j.OrglAmt), j.DebtObjID,
+           IF(e.TransID = 'FN' AND j.DebtObjID <> '', e.MRowID, ''), e.OrglID, e.OrglRate,
            j.ProjID, j.JobID, j.CostID, j.Remark1, CAST(j.o AS CHAR), j.VatID, j.VatAcctID, j.BefVat, j.Vat, ROW_NUMBER() OVER (ORDER BY j.o, j.k)
       FROM j JOIN GA_tblEntry e ON e.MRowID = MRowID
      WHERE j.Amt <> 0 OR j.BefVat <> 0;
+    DROP TEMPORARY TABLE IF EXISTS GA_ttVch;
+    CREATE TEMPORARY TABLE GA_ttVch AS SELECT MRowID AS MRowID, TRUE AS IsMod;
+    CALL GA_spEntryPost_Debt();
+    DROP TEMPORARY TABLE GA_ttVch;
 END //
 
 CREATE PROCEDURE FA_pEntry_Del(IN MRowID VARCHAR(20))
 BEGIN
     DELETE d FROM FA_tblEntryDetail d WHERE d.MRowID = MRowID AND d.SessionID = '';
     DELETE f FROM FA_tblEntry f WHERE f.MRowID = MRowID;
-    DELETE v FROM GA_tblEntryDev v WHERE v.MRowID = MRowID;
-    DELETE d FROM GA_tblEntryDetail d WHERE d.MRowID = MRowID;
-    DELETE e FROM GA_tblEntry e WHERE e.MRowID = MRowID;
+    CALL GA_spEntry_Del(MRowID);
 END //
 
 -- The lines of a voucher (or, IsTemp, those staged under the session given as MRowID) with every column the FA screens read.

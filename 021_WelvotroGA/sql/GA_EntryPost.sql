@@ -169,10 +169,11 @@ BEGIN
     SELECT e.MRowID, e.DocumentID, e.DocumentDate, e.DocumentDate,
            COALESCE((SELECT s.DebtDate FROM SM_tblDelivery s WHERE s.MRowID = e.MRowID), (SELECT r.DebtDate FROM PM_tblReceive r WHERE r.MRowID = e.MRowID),
                     (SELECT p.DebtDate FROM PM_tblInvoice p WHERE p.MRowID = e.MRowID), (SELECT f.DebtDate FROM MM_tblProduct f WHERE f.MRowID = e.MRowID),
-                    (SELECT o.DebtDate FROM OM_tblInvoice o WHERE o.MRowID = e.MRowID), e.DocumentDate),
+                    (SELECT o.DebtDate FROM OM_tblInvoice o WHERE o.MRowID = e.MRowID), (SELECT a.DebtDate FROM FA_tblEntry a WHERE a.MRowID = e.MRowID), e.DocumentDate),
            t.AccountID, e.ObjectID, t.DebtObjID,
            COALESCE((SELECT s.StaffID FROM SM_tblDelivery s WHERE s.MRowID = e.MRowID), (SELECT r.StaffID FROM PM_tblReceive r WHERE r.MRowID = e.MRowID),
-                    (SELECT p.StaffID FROM PM_tblInvoice p WHERE p.MRowID = e.MRowID), (SELECT o.StaffID FROM OM_tblInvoice o WHERE o.MRowID = e.MRowID), ''),
+                    (SELECT p.StaffID FROM PM_tblInvoice p WHERE p.MRowID = e.MRowID), (SELECT o.StaffID FROM OM_tblInvoice o WHERE o.MRowID = e.MRowID),
+                    (SELECT a.StaffID FROM FA_tblEntry a WHERE a.MRowID = e.MRowID), ''),
            e.OrglID, e.OrglRate, e.TransID, e.BranchID, e.ProjID, IFNULL(v.InvForm, ''), IFNULL(v.InvSeri, ''), IFNULL(v.InvNo, ''), v.InvDate,
            e.Memo1, e.iData, e.CreatorID
       FROM (SELECT d.MRowID, MIN(d.AccountID) AS AccountID, MIN(d.DebtObjID) AS DebtObjID
