@@ -109,6 +109,30 @@ Public Class FATests
         screen.Close()
     End Sub
 
+    ' FL: on an empty list, the first card saved leaves add mode, listed under the key it was saved with.
+    <Fact>
+    Public Sub AssetList_FirstCardOnAnEmptyList_LeavesAddMode()
+        Query("DELETE FROM FA_tblAssetList WHERE AssetID = 'TFA-10'")
+        Query("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('2113T', N'Máy thử', 2), ('2141T', N'Hao mòn thử', 2)")
+        Query("INSERT IGNORE INTO CL_tblItemUM (UMID, UMName1) VALUES ('CAI', N'Cái')")
+        JS_dtAcct = Nothing
+        Dim screen = Session.Open("FL")
+        Dim findBar = Session.Find(Of JS_FindBar)(screen, "JS_FindBar1")
+        findBar.Except = "A.AssetID = 'TFA-10'"
+        findBar.Find()
+        Assert.Equal(0, Session.Find(Of GridView)(screen, "dgvList").RowCount)
+        Using Session.Answer(DialogResult.OK)
+            Session.Press(screen, "btnAdd")
+            For Each v In {"txtAssetID=TFA-10", "txtAssetName1=Máy đầu tiên", "cmbUMID=CAI", "cmbFaAcctID=2113T", "cmbDepAcctID=2141T"}
+                Session.Enter(screen, v.Split("="c)(0), v.Split("="c)(1))
+            Next
+            Session.Press(screen, "btnSave")
+        End Using
+        Dim card = CStr(Query("SELECT CardID FROM FA_tblAssetList WHERE AssetID = 'TFA-10'").Rows(0)(0))
+        Assert.Equal({card, "True"}, {CStr(Session.Find(Of GridView)(screen, "dgvList").GetRowCellValue(0, "CardID")), CStr(Session.Find(Of Button)(screen, "btnAdd").Enabled)})
+        screen.Close()
+    End Sub
+
     ' FL's print: FA_prtAssetList writes the cards and the preview opens on FL's template.
     <Fact>
     Public Sub AssetList_PrintsTheCardsIntoThePreview()

@@ -88,7 +88,11 @@ Public Class FA_clsAssetList
             .Item("UMID") = ""
             .Item("iLocked") = 0
         End With
+        ' On an empty list the bound boxes would take the first row while the table is still indexing it, and a combo writing its
+        ' value back there leaves the row twice in the CardID index; they take it once it is in.
+        ListBind.SuspendBinding()
         ListData.Rows.Add(dr)
+        ListBind.ResumeBinding()
         ListBind.MoveLast()
         ListRead()
 
@@ -154,10 +158,11 @@ Public Class FA_clsAssetList
         End With
 
         If dtb.Rows.Count > 0 Then
-            ' The CardID the procedure returns is stored in the row. Later saves, deletes and
-            ' ListExists then use it.
+            ' The CardID the procedure returns is stored in the row and shown in the bound boxes
+            ' (BefSave has already written them to the row). Later saves, deletes and ListExists
+            ' then use it.
             dr.Item("CardID") = dtb.Rows(0).Item("CardID")
-            ListWrite()
+            ListRead()
             ' The result is the IsReturn flag. When the procedure returns no row, the result is
             ' False.
             Return dtb.Rows(0).Item("IsReturn")
