@@ -1055,10 +1055,9 @@ Public Class MMTests
         Exec("DELETE FROM CZ_tblSelectedList WHERE SessionID = 'T5BSES'")
     End Sub
 
-    ' MF: two receipts of 5 of order T38O-31's products, with the materials their norm takes out of the 50 issued to the order, each
-    ' saved from the screen under an automatic number: the second takes the number after the first's.
-    <Fact>
-    Public Sub Receipt_ASecondReceiptSavesUnderTheNextNumber()
+    ' Order T38O-31 of 20 of the product into store T38K1, in stage T38S1 of workshop T38W, with 50 of the material ME issued to it
+    ' (from the workshop's store T38K3); the test's earlier receipts removed.
+    Private Shared Sub ReceiptOrder()
         Norm()
         Exec("INSERT INTO CL_tblObjectList (ObjectID, ObjectName1, IsDepartment) VALUES ('T38W', 'Xưởng thống kê', 1) ON DUPLICATE KEY UPDATE IsDepartment = 1")
         Exec("INSERT IGNORE INTO CL_tblPMStage (StageID, StageName1) VALUES ('T38S1', 'Cắt thử')")
@@ -1072,38 +1071,85 @@ Public Class MMTests
         Exec("REPLACE INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, TransID) VALUES ('T38E31', 'T38E-31', CURDATE(), 'ME')")
         Exec("REPLACE INTO IM_tblEntryItem (RowID, MRowID, MOMRowID, ItemID, StoreID, QtyUM1, IsInput) VALUES ('T38I31', 'T38E31', 'T38O31', '" & Material & "', 'T38K3', 50, 0)")
         JS_dtAcct = Nothing
-        For k = 1 To 2
-            Dim screen = Session.Open("MF")
-            Session.Press(screen, "btnAdd")
-            Session.Enter(screen, "cmbObjectID", "T38W")
-            Session.Enter(screen, "cmbStageID", "T38S1")
-            Session.Enter(screen, "txtMemo1", "T38 nhập " & k)
-            Session.Enter(screen, "txtMOID", "T38O-31")
-            GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Session.Find(Of Control)(screen, "btnMOID"), {EventArgs.Empty})
-            Dim lines = Session.Find(Of GridView)(screen, "dgvItemF")
-            For Each c In {New With {.F = "QtyUM1", .V = CObj(5D)}, New With {.F = "QtyUM2", .V = CObj(5D)}, New With {.F = "IvmAcctID", .V = CObj("155T38")}, New With {.F = "OffAcctID", .V = CObj("154T38")}}
-                lines.SetRowCellValue(0, c.F, c.V)
-            Next
-            Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabDetail")
-            tabs.GetType().GetMethod("RaiseHeaderButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(tabs, {tabs.CustomHeaderButtons.Cast(Of Object).Single(Function(b) "CalcM".Equals(CObj(b).Tag))})
-            Dim materials = Session.Find(Of GridView)(screen, "dgvItemM")
-            materials.SetRowCellValue(0, "StoreID", "T38K3")
-            materials.SetRowCellValue(0, "IvmAcctID", "155T38")
-            materials.SetRowCellValue(0, "OffAcctID", "621T38")
-            Using Session.Answer(DialogResult.Cancel)
-                Session.Press(screen, "btnSave")
-            End Using
+    End Sub
+
+    ' MF as the user enters it: a new receipt of 5 of order T38O-31's product, its materials by the norm from the workshop's store,
+    ' saved under an automatic number; the screen is returned.
+    Private Shared Function EnterReceipt(memo As String) As Form
+        Dim screen = Session.Open("MF")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "cmbObjectID", "T38W")
+        Session.Enter(screen, "cmbStageID", "T38S1")
+        Session.Enter(screen, "txtMemo1", memo)
+        Session.Enter(screen, "txtMOID", "T38O-31")
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Session.Find(Of Control)(screen, "btnMOID"), {EventArgs.Empty})
+        Dim lines = Session.Find(Of GridView)(screen, "dgvItemF")
+        For Each c In {New With {.F = "QtyUM1", .V = CObj(5D)}, New With {.F = "QtyUM2", .V = CObj(5D)}, New With {.F = "IvmAcctID", .V = CObj("155T38")}, New With {.F = "OffAcctID", .V = CObj("154T38")}}
+            lines.SetRowCellValue(0, c.F, c.V)
         Next
-        Dim numbers = Rows("SELECT DocumentID FROM GA_tblEntry WHERE TransID = 'MF' AND Memo1 LIKE 'T38 nhập%' ORDER BY Memo1")
+        Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabDetail")
+        tabs.GetType().GetMethod("RaiseHeaderButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(tabs, {tabs.CustomHeaderButtons.Cast(Of Object).Single(Function(b) "CalcM".Equals(CObj(b).Tag))})
+        Dim materials = Session.Find(Of GridView)(screen, "dgvItemM")
+        materials.SetRowCellValue(0, "StoreID", "T38K3")
+        materials.SetRowCellValue(0, "IvmAcctID", "155T38")
+        materials.SetRowCellValue(0, "OffAcctID", "621T38")
+        Using Session.Answer(DialogResult.Cancel)
+            Session.Press(screen, "btnSave")
+        End Using
+        Return screen
+    End Function
+
+    Private Shared Sub ReceiptOrderClear()
         For Each id In Rows("SELECT MRowID FROM GA_tblEntry WHERE TransID = 'MF' AND Memo1 LIKE 'T38 nhập%'")
             Exec("CALL MM_spProduct_Del('" & id & "')")
         Next
         For Each q In {"IM_tblEntryItem WHERE MOMRowID = 'T38O31'", "GA_tblEntry WHERE MRowID = 'T38E31'", "MM_tblOrderF WHERE MRowID = 'T38O31'", "MM_tblOrder WHERE MRowID = 'T38O31'"}
             Exec("DELETE FROM " & q)
         Next
+    End Sub
+
+    ' MF: two receipts of 5 of order T38O-31's products, with the materials their norm takes out of the 50 issued to the order, each
+    ' saved from the screen under an automatic number: the second takes the number after the first's.
+    <Fact>
+    Public Sub Receipt_ASecondReceiptSavesUnderTheNextNumber()
+        ReceiptOrder()
+        For k = 1 To 2
+            EnterReceipt("T38 nhập " & k)
+        Next
+        Dim numbers = Rows("SELECT DocumentID FROM GA_tblEntry WHERE TransID = 'MF' AND Memo1 LIKE 'T38 nhập%' ORDER BY Memo1")
+        ReceiptOrderClear()
         Assert.Equal(2, numbers.Length)
         Dim tail = Function(n As String) CInt(Text.RegularExpressions.Regex.Match(n, "\d+$").Value)
         Assert.Equal(numbers(0).Substring(0, numbers(0).Length - 5) & (tail(numbers(0)) + 1).ToString("00000"), numbers(1))
+    End Sub
+
+    ' MF puts the 5 received into the order line's store T38K1, which held 10 worth 1,000 (IM12: 15), and takes out none of the
+    ' materials, which ME issued to the order; the costing run, pricing internal receipts, prices the 5 at that average (500), and
+    ' the receipt's delete takes its stock line away.
+    <Fact>
+    Public Sub Receipt_PutsTheProductInItsStoreAndTheCostingRunPricesIt()
+        ReceiptOrder()
+        Exec("REPLACE INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, TransID, BranchID) VALUES ('T38E33', 'T38E-33', CURDATE() - INTERVAL 1 DAY, 'II', '" & JS_BranchID & "')")
+        Exec("REPLACE INTO IM_tblEntryItem (RowID, MRowID, ItemID, StoreID, IvmAcctID, QtyUM1, CostAmt, IsInput) VALUES ('T38I33', 'T38E33', '" & Product & "', 'T38K1', '155T38', 10, 1000, 1)")
+        Try
+            Dim id = Session.Find(Of Control)(EnterReceipt("T38 nhập kho"), "txtMRowID").Text
+            Assert.Equal({Product}, Rows("SELECT ItemID FROM IM_tblEntryItem WHERE MRowID = '" & id & "'"))
+            With New IM.IM_clsViewAvg
+                .ParaFR.MenuID = "IMZ1" : .ParaFR.Date1 = Today : .ParaFR.Date2 = Today : .ParaFR.iData = 0 : .ParaFR.IsFooterPrt = True
+                Assert.True(.RunAVG())
+            End With
+            Dim screen = Session.Open("IM12")
+            Session.Find(Of Welvotro.AP.AP_ucPrintListed)(screen, "AP_ItemListed1").Text = Product
+            Session.Press(screen, "btnGrid")
+            Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
+            Assert.Equal({"T38K1 15 1500"}, Enumerable.Range(0, grid.RowCount).Where(Function(i) CStr(grid.GetRowCellValue(i, "StoreID")) = "T38K1").Select(Function(i) String.Join(" ", grid.GetRowCellValue(i, "StoreID"), CDec(grid.GetRowCellValue(i, "DQtyUM1")).ToString("0.##"), CDec(grid.GetRowCellValue(i, "DCostAmt")).ToString("0.##"))))
+            Exec("CALL MM_spProduct_Del('" & id & "')")
+            Assert.Empty(Rows("SELECT ItemID FROM IM_tblEntryItem WHERE MRowID = '" & id & "'"))
+        Finally
+            ReceiptOrderClear()
+            Exec("DELETE FROM IM_tblEntryItem WHERE MRowID = 'T38E33'")
+            Exec("DELETE FROM GA_tblEntry WHERE MRowID = 'T38E33'")
+        End Try
     End Sub
 
     ' OF's labels (F10/F11): a label weighed on an order's product line comes in as a receipt line of that order and its sales order.

@@ -535,6 +535,39 @@ Public Class OMTests
         Assert.Equal("T8OM", CStr(Session.Find(Of GridView)(reopened, "dgvItemM").GetRowCellValue(0, "MItemID")))
     End Sub
 
+    ' Lets the screen's worker post the document it saved (on the screen's thread).
+    Private Shared Sub Posted(screen As Form)
+        Dim id = Session.Find(Of Control)(screen, "txtMRowID").Text
+        For i = 1 To 100
+            Application.DoEvents()
+            If Rows("SELECT COUNT(*) FROM GA_tblEntryDetail WHERE MRowID = '" & id & "'")(0) <> "0" Then Exit Sub
+            Threading.Thread.Sleep(50)
+        Next
+    End Sub
+
+    ' OF: the receipt of the 60 left on the vendor's order puts them into the product's store (IM12) and, at their fee (60 at 90), on
+    ' their stock account against the work in progress (GA12).
+    <Fact>
+    Public Sub Product_PutsTheProductInItsStoreAndOnItsStockAccount()
+        Dim screen = ProductDoc("OF", 1, "T8OF-5")
+        Materials(screen)
+        Save(screen)
+        Posted(screen)
+        Dim stock = Session.Open("IM12")
+        Session.Find(Of Welvotro.AP.AP_ucPrintListed)(stock, "AP_ItemListed1").Text = Item
+        Session.Press(stock, "btnGrid")
+        Dim grid = Session.Find(Of GridView)(stock, "dgbGrid")
+        Assert.Equal({"T8OK 60 5400"}, Enumerable.Range(0, grid.RowCount).Select(Function(i) String.Join(" ", grid.GetRowCellValue(i, "StoreID"), CDec(grid.GetRowCellValue(i, "DQtyUM1")).ToString("0.##"), CDec(grid.GetRowCellValue(i, "DCostAmt")).ToString("0.##"))))
+        Dim ledger = Session.Open("GA12")
+        Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(ledger, "AP_PeriodDate1").Date1 = Today
+        Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(ledger, "AP_PeriodDate1").Date2 = Today
+        Dim accounts As Object = Session.Find(Of Control)(ledger, "AP_AcctListed1")
+        accounts.Text = "T8K5"
+        Session.Press(ledger, "btnGrid")
+        Dim lines = Session.Find(Of GridView)(ledger, "dgbGrid")
+        Assert.Equal({"OF T8K5 T8K8 5400 0"}, Enumerable.Range(0, lines.RowCount).Select(Function(i) String.Join(" ", {"TransID", "AccountID", "OffAcctID", "BaseDeb", "BaseCrd"}.Select(Function(c) If(TypeOf lines.GetRowCellValue(i, c) Is Decimal, CDec(lines.GetRowCellValue(i, c)).ToString("0.##"), CStr(lines.GetRowCellValue(i, c)))))))
+    End Sub
+
     ' OF's order picker on an order of two lines (100 at 90, 40 of it received; 30 in another colour at 20): each line pulled comes
     ' with its amount.
     <Fact>

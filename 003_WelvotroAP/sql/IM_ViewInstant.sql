@@ -119,8 +119,8 @@ BEGIN
 END //
 
 -- The lines of document MRowID (or those picked under SessionID) of any kind that opens the item cards: stock lines (IM's
--- documents, PI), stock requests (IS, IR), products received (MF, OF, OT), products ordered (MO, OO), purchase orders (PO), with
--- their document's number, date and kind, in temporary table IM_ttItemCard.
+-- documents, PI, MF, OF, OT), stock requests (IS, IR), products received with no stock line (services), products ordered (MO, OO),
+-- purchase orders (PO), with their document's number, date and kind, in temporary table IM_ttItemCard.
 CREATE PROCEDURE IM_spItemCard_Lines(IN MRowID VARCHAR(20), IN SessionID VARCHAR(20))
 BEGIN
     DROP TEMPORARY TABLE IF EXISTS IM_ttItemCard;
@@ -130,6 +130,7 @@ BEGIN
       FROM (SELECT i.RowID, i.MRowID, i.ItemID, i.ColorID, i.SizeID, i.LotID, i.StoreID, i.QtyUM1, i.QtyUM2, i.Remark1, i.iRow FROM IM_tblEntryItem i
             UNION ALL SELECT r.RowID, r.MRowID, r.ItemID, r.ColorID, r.SizeID, r.LotID, r.StoreID, r.QtyUM1, r.QtyUM2, r.Remark1, r.iRow FROM IM_tblRequireItem r
             UNION ALL SELECT f.RowID, f.MRowID, f.FItemID, f.FColorID, f.FSizeID, f.LotID, f.StoreID, f.QtyUM1, f.QtyUM2, f.Remark1, f.iRow FROM MM_tblProductF f
+                       WHERE NOT EXISTS (SELECT 1 FROM IM_tblEntryItem k WHERE k.RowID = f.RowID)
             UNION ALL SELECT f.RowID, f.MRowID, f.FItemID, f.FColorID, f.FSizeID, f.LotID, f.StoreID, f.QtyUM1, f.QtyUM2, f.Remark1, f.iRow FROM MM_tblOrderF f
             UNION ALL SELECT p.RowID, p.MRowID, p.ItemID, p.ColorID, p.SizeID, '', p.StoreID, p.QtyUM1, p.QtyUM2, p.Remark1, p.iRow FROM PM_tblOrderItem p) l
       LEFT JOIN (SELECT e.MRowID, e.DocumentID, e.DocumentDate, e.TransID FROM GA_tblEntry e

@@ -22,9 +22,9 @@ BEGIN
     SELECT i.ItemID, i.ColorID, i.SizeID, IF(IsAcct, i.IvmAcctID, '') AS IvmAcctID, IF(IsLot, i.LotID, '') AS LotID,
            IF(IsBranch, e.BranchID, '') AS BranchID,
            SUM(IF(e.DocumentDate < Date1, IF(i.IsInput, 1, -1) * i.QtyUM1, 0)
-             + IF(e.DocumentDate >= Date1 AND i.IsInput AND NOT (e.TransID IN ('IT', 'IN') OR (IsExpII AND e.TransID = 'II')), i.QtyUM1, 0)) AS Qty,
+             + IF(e.DocumentDate >= Date1 AND i.IsInput AND NOT (e.TransID IN ('IT', 'IN') OR (IsExpII AND e.TransID IN ('II', 'MF'))), i.QtyUM1, 0)) AS Qty,
            SUM(IF(e.DocumentDate < Date1, IF(i.IsInput, 1, -1) * i.CostAmt, 0)
-             + IF(e.DocumentDate >= Date1 AND i.IsInput AND NOT (e.TransID IN ('IT', 'IN') OR (IsExpII AND e.TransID = 'II')), i.CostAmt, 0)) AS Amt,
+             + IF(e.DocumentDate >= Date1 AND i.IsInput AND NOT (e.TransID IN ('IT', 'IN') OR (IsExpII AND e.TransID IN ('II', 'MF'))), i.CostAmt, 0)) AS Amt,
            CAST(0 AS DECIMAL(24,8)) AS AvgCost
       FROM IM_tblEntryItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID
      WHERE e.DocumentDate <= Date2 AND e.iData IN (1, IFNULL(iData, e.iData))
@@ -34,8 +34,8 @@ BEGIN
 END //
 
 -- Weighted average cost over Date1..Date2: the value of every line going out (and of the transfer lines coming in, which take the
--- value of their line out; of internal receipts II too with IsExpII) becomes its quantity at the average cost. IsNoneSet leaves the
--- lines as they are. The averages also go to z<OutputName>_IM_ViewAvg for the grid.
+-- value of their line out; of internal receipts, II and production's MF, too with IsExpII) becomes its quantity at the average cost.
+-- IsNoneSet leaves the lines as they are. The averages also go to z<OutputName>_IM_ViewAvg for the grid.
 CREATE PROCEDURE IM_spViewAvg_Run(IN MenuID VARCHAR(10), IN BranchID VARCHAR(10), IN Date1 DATE, IN Date2 DATE, IN iData TINYINT,
     IN IsBranch BOOLEAN, IN IsAcct BOOLEAN, IN IsLot BOOLEAN, IN IsExpII BOOLEAN, IN IsNoneSet BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
@@ -49,7 +49,7 @@ BEGIN
                          AND a.LotID = IF(vLot, i.LotID, '') AND a.BranchID = IF(vBr, e.BranchID, '')
            SET i.CostAmt = ROUND(i.QtyUM1 * a.AvgCost, 2)
          WHERE e.DocumentDate BETWEEN Date1 AND Date2 AND e.iData IN (1, IFNULL(iData, e.iData)) AND a.Qty <> 0
-           AND (NOT i.IsInput OR (IFNULL(IsExpII, 0) AND e.TransID = 'II'));
+           AND (NOT i.IsInput OR (IFNULL(IsExpII, 0) AND e.TransID IN ('II', 'MF')));
         UPDATE IM_tblEntryItem i JOIN IM_tblEntryItem o ON o.RowID = CONCAT(LEFT(i.RowID, 18), '.0') AND o.MRowID = i.MRowID
            SET i.CostAmt = o.CostAmt
          WHERE i.IsInput AND i.RowID LIKE '%.1';

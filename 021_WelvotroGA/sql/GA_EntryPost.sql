@@ -113,9 +113,9 @@ BEGIN
      WHERE t.IsMod AND t.TransID IN ('II', 'IE', 'IA');
 END //
 
--- Outsourced products received OF and returned OT: the products from the work in progress (OffAcctID) to their stock account, the
--- materials used from stock to their OffAcctID, at cost; the outsourcer's fee to ExpAcctID and its VAT against the debt, unless the
--- fee is not booked (IsNoneCost). Invoices OV.
+-- Outsourced products received OF and returned OT: the products from the work in progress (OffAcctID) to their stock account at
+-- their stock line's cost (which the costing run prices), the materials used from stock to their OffAcctID, at cost; the
+-- outsourcer's fee to ExpAcctID and its VAT against the debt, unless the fee is not booked (IsNoneCost). Invoices OV.
 CREATE PROCEDURE GA_spEntryPost_OM()
 BEGIN
     DECLARE vNone VARCHAR(50) DEFAULT IFNULL((SELECT MAX(t.NoneVatAcctID) FROM OM_tblSetup t), '');
@@ -125,7 +125,8 @@ BEGIN
                                  ELSE IF(p.IsNoneVat AND vNone <> '', vNone, p.VatAcctID) END,
            CASE k.Tag WHEN '1' THEN f.IvmAcctID WHEN '2' THEN p.ExpAcctID ELSE IF(p.IsNoneVat AND vNone <> '', vNone, p.VatAcctID) END,
            IF(k.Tag = '1', f.OffAcctID, p.DebtAcctID),
-           t.g * CASE k.Tag WHEN '1' THEN f.CostAmt WHEN '2' THEN IF(p.IsNoneCost, 0, f.AmtBefVat) ELSE IF(p.IsNoneCost, 0, f.AmtOfVat) END,
+           t.g * CASE k.Tag WHEN '1' THEN IFNULL((SELECT SUM(i.CostAmt) FROM IM_tblEntryItem i WHERE i.RowID = f.RowID AND i.MRowID = f.MRowID),
+                                                  f.CostAmt) WHEN '2' THEN IF(p.IsNoneCost, 0, f.AmtBefVat) ELSE IF(p.IsNoneCost, 0, f.AmtOfVat) END,
            t.g * CASE k.Tag WHEN '1' THEN 0 WHEN '2' THEN IF(p.IsNoneCost, 0, f.AmtBefVat) ELSE IF(p.IsNoneCost, 0, f.AmtOfVat) END,
            k.Tag = '1', IF(k.Tag = '1', 0, -1), e.ObjectID, e.MRowID, IF(f.ProjID <> '', f.ProjID, e.ProjID),
            IF(k.Tag = '1' AND f.JobID <> '', f.JobID, p.JobID), IF(k.Tag = '1' AND f.CostID <> '', f.CostID, p.CostID), IF(k.Tag = '3', 1, 0),

@@ -100,11 +100,30 @@ BEGIN
            t.IsWrap, t.Remark1, t.Remark2, t.ViewF3ID, t.iRow
       FROM MM_tmpProductM t WHERE t.SessionID = SessionID;
     DELETE t FROM MM_tmpProductM t WHERE t.SessionID = SessionID;
+    -- The stock lines, under the lines' keys: the products and scrap received (a return's go back out; services hold no stock) at
+    -- their value, the materials' and the outsourcer's fee, on their order as they come in; of the materials, only those of a receipt
+    -- from production on no order leave their store: the others record the use of what ME or OE issued to the order.
+    DELETE k FROM IM_tblEntryItem k WHERE k.MRowID = vID;
+    INSERT INTO IM_tblEntryItem (RowID, MRowID, SOMRowID, MPMRowID, MOMRowID, IRSRowID, SODRowID, ItemID, ColorID, SizeID, AbcID, LotID,
+           QtyUM1, QtyUM2, QtyUM3, CostAmt, StoreID, LocalID, IvmAcctID, OffAcctID, ProjID, JobID, CostID, Remark1, Remark2, ViewF3ID,
+           IsInput, iRow)
+    SELECT f.RowID, vID, f.SOMRowID, f.MPMRowID, IF(TransID = 'OT', '', f.MOMRowID), f.IRSRowID, f.SODRowID, f.FItemID, f.FColorID,
+           f.FSizeID, f.AbcID, f.LotID, f.QtyUM1, f.QtyUM2, f.QtyUM3, f.CostAmt + f.AmtBefVat, f.StoreID, f.LocalID, f.IvmAcctID,
+           f.OffAcctID, f.ProjID, f.JobID, f.CostID, f.Remark1, f.Remark2, f.ViewF3ID, IFNULL(TransID, 'MF') <> 'OT', f.iRow
+      FROM MM_tblProductF f JOIN CL_tblItemList c ON c.ItemID = f.FItemID AND c.iItem <> 0
+     WHERE f.MRowID = vID
+    UNION ALL
+    SELECT m.RowID, vID, m.SOMRowID, m.MPMRowID, '', '', m.SODRowID, m.MItemID, m.MColorID, m.MSizeID, m.AbcID, m.LotID, m.QtyUM1, m.QtyUM2,
+           m.QtyUM3, m.CostAmt, m.StoreID, m.LocalID, m.IvmAcctID, m.OffAcctID, m.ProjID, m.JobID, m.CostID, m.Remark1, m.Remark2,
+           m.ViewF3ID, FALSE, m.iRow
+      FROM MM_tblProductM m
+     WHERE m.MRowID = vID AND m.MOMRowID = '' AND IFNULL(TransID, 'MF') = 'MF';
     SELECT vID AS MRowID, vDoc AS DocumentID, 1 AS IsReturn;
 END //
 
 CREATE PROCEDURE MM_spProduct_Del(IN MRowID VARCHAR(20))
 BEGIN
+    DELETE k FROM IM_tblEntryItem k WHERE k.MRowID = MRowID;
     DELETE f FROM MM_tblProductF f WHERE f.MRowID = MRowID;
     DELETE m FROM MM_tblProductM m WHERE m.MRowID = MRowID;
     DELETE p FROM MM_tblProduct p WHERE p.MRowID = MRowID;
