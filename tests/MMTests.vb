@@ -129,7 +129,8 @@ Public Class MMTests
     End Sub
 
     ' MOC: an order holds what was issued to it less what its receipts used (10 - 4); the clearing saves that as an IE voucher on the
-    ' order, and the order holds nothing after it: MM82 shows the 10 issued, the 6 cleared taken back and nothing held, MM83 no row.
+    ' order, and the order holds nothing after it: MM82 shows the 10 issued, the 6 cleared taken back and nothing held, MM83 no row,
+    ' MM44 the 10 issued.
     <Fact>
     Public Sub MaterialClear_SavesAnOrdersLeftoverAsAVoucherAndTheOrderHoldsNoMore()
         Items()
@@ -158,14 +159,18 @@ Public Class MMTests
         End Using
         Assert.Equal({"IE|MOC|6.0000"}, Rows("SELECT e.TransID, e.SysID, i.QtyUM1 FROM IM_tblEntryItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID WHERE i.MOMRowID = 'T38O3' AND e.SysID = 'MOC'"))
         Assert.Empty(Rows("CALL MM_spMaterialClear_Get('T38O-3', CURDATE())"))
-        For Each code In {"MM82", "MM83"}
+        For Each code In {"MM82", "MM83", "MM44"}
             Dim report = Session.Open(code)
             Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(report, "AP_PeriodDate1").Date1 = Today
             Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(report, "AP_PeriodDate1").Date2 = Today
             Session.Press(report, "btnGrid")
             Dim rows = Session.Find(Of GridView)(report, "dgbGrid")
             Dim held = Enumerable.Range(0, rows.RowCount).Where(Function(i) CStr(rows.GetRowCellValue(i, "MOID")) = "T38O-3")
-            If code = "MM83" Then Assert.Empty(held) Else Assert.Equal({"10 6 4 0"}, held.Select(Function(i) String.Join(" ", {"QtyUM1ME", "QtyUM1MI", "QtyUM1MF", "QtyUM1MD"}.Select(Function(c) CDec(rows.GetRowCellValue(i, c)).ToString("0.##")))))
+            Select Case code
+                Case "MM83" : Assert.Empty(held)
+                Case "MM44" : Assert.Equal(10D, held.Sum(Function(i) CDec(rows.GetRowCellValue(i, "QtyUM1"))))
+                Case Else : Assert.Equal({"10 6 4 0"}, held.Select(Function(i) String.Join(" ", {"QtyUM1ME", "QtyUM1MI", "QtyUM1MF", "QtyUM1MD"}.Select(Function(c) CDec(rows.GetRowCellValue(i, c)).ToString("0.##")))))
+            End Select
         Next
         Exec("DELETE FROM MM_tblOrderF WHERE RowID = 'T38F3'")
     End Sub

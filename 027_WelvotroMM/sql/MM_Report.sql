@@ -64,9 +64,9 @@ DELIMITER ;
 DELIMITER //
 
 -- Bảng kê nguyên liệu đã cấp (MM43 detail, MM44 summary): the stock lines issued to production (iTrans 2) or outsourcing (3) orders,
--- or both (1), less those taken back, dated Date1..Date2 (as MM82: not the orders' products received); MOID, ObjectID, StageID,
--- MItemID: '' or '%' all, '<Listed>' the codes picked under SessionID (MO, CLO, CLI), else that code; branches picked under ADB when
--- IsBranch. Fills z<OutputName>_MM_tmpMaterialX.
+-- or both (1), less those taken back, dated Date1..Date2 (as MM82: neither the clearings, the IE vouchers of SysID MOC, nor the
+-- orders' products received); MOID, ObjectID, StageID, MItemID: '' or '%' all, '<Listed>' the codes picked under SessionID (MO, CLO,
+-- CLI), else that code; branches picked under ADB when IsBranch. Fills z<OutputName>_MM_tmpMaterialX.
 CREATE PROCEDURE MM_rptMaterialX(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN SOID VARCHAR(50), IN MPID VARCHAR(50),
     IN MOID VARCHAR(50), IN ObjectID VARCHAR(50), IN StageID VARCHAR(50), IN RItemID VARCHAR(50), IN FItemID VARCHAR(50), IN MItemID VARCHAR(50),
     IN iTrans TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN CreatorID VARCHAR(20), IN OutputName VARCHAR(100))
@@ -86,7 +86,7 @@ BEGIN
       FROM IM_tblEntryItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID JOIN MM_tblOrder o ON o.MRowID = i.MOMRowID
       LEFT JOIN MM_tblMaster p ON p.MRowID = i.MPMRowID LEFT JOIN CL_tblObjectList b ON b.ObjectID = o.ObjectID
       LEFT JOIN CL_tblPMStage s ON s.StageID = o.StageID LEFT JOIN CL_tblItemList c ON c.ItemID = i.ItemID
-     WHERE e.DocumentDate BETWEEN Date1 AND Date2
+     WHERE e.DocumentDate BETWEEN Date1 AND Date2 AND e.SysID <> 'MOC'
        AND NOT (i.IsInput AND EXISTS (SELECT 1 FROM MM_tblOrderF f WHERE f.MRowID = i.MOMRowID AND f.FItemID = i.ItemID))
        AND (IFNULL(iTrans, 1) NOT IN (2, 3) OR o.TransID = IF(iTrans = 2, 'MO', 'OO'))
        AND (NOT IFNULL(IsBranch, 0) OR NOT EXISTS (SELECT 1 FROM MM_tmpPick k WHERE k.ListID = 'ADB')
