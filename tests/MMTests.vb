@@ -800,6 +800,36 @@ Public Class MMTests
         End Try
     End Sub
 
+    ' MR: two requests saved from the screen under automatic numbers: each is saved under the number its screen showed, the second
+    ' under the next.
+    <Fact>
+    Public Sub Request_ASecondRequestSavesUnderTheNumberItsScreenShows()
+        Items()
+        Exec("INSERT INTO CL_tblObjectList (ObjectID, ObjectName1, IsDepartment) VALUES ('T38W', 'Xưởng thống kê', 1) ON DUPLICATE KEY UPDATE IsDepartment = 1")
+        Exec("INSERT IGNORE INTO CL_tblStoreList (StoreID, StoreName1, iStore) VALUES ('T38K1', 'Kho thử', 0)")
+        Exec("DELETE FROM MM_tblRequireItem WHERE MRowID IN (SELECT r.MRowID FROM MM_tblRequire r WHERE r.Memo1 LIKE 'T38 yêu cầu%')")
+        Exec("DELETE FROM MM_tblRequire WHERE Memo1 LIKE 'T38 yêu cầu%'")
+        Dim shown As New List(Of String)
+        For k = 1 To 2
+            Dim screen = Session.Open("MR")
+            Session.Press(screen, "btnAdd")
+            Session.Enter(screen, "cmbObjectID", "T38W")
+            Session.Enter(screen, "txtMemo1", "T38 yêu cầu " & k)
+            Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
+            GetType(DevExpress.XtraGrid.Views.Base.BaseView).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lines, {EventArgs.Empty})
+            lines.SetRowCellValue(0, "FItemID", Product)
+            lines.SetRowCellValue(0, "StoreID", "T38K1")
+            lines.SetRowCellValue(0, "QtyUM1", 10D)
+            lines.SetRowCellValue(0, "DateTime2", Today)
+            Using Session.Answer(DialogResult.Cancel)
+                Session.Press(screen, "btnSave")
+            End Using
+            shown.Add(Session.Find(Of Control)(screen, "txtRequireID").Text)
+        Next
+        Assert.Equal(shown, Rows("SELECT RequireID FROM MM_tblRequire WHERE Memo1 LIKE 'T38 yêu cầu%' ORDER BY Memo1"))
+        Assert.NotEqual(shown(0), shown(1))
+    End Sub
+
     ' MNE: a norm's material line found, edited in the grid and saved; reopened, the line has its new quantity.
     <Fact>
     Public Sub NormEdit_SavesAMaterialLinesQuantityAndItComesBackOnReopen()

@@ -85,7 +85,8 @@ BEGIN
      LIMIT 1;
 END //
 
--- Adds (iSave 2) or changes a requirement and replaces its lines with those staged under SessionID; returns MRowID, RequireID, IsReturn.
+-- Adds (iSave 2; an empty number with IsAutoID gets the next one on FixedID) or changes a requirement and replaces its lines with those
+-- staged under SessionID; returns MRowID, RequireID, IsReturn.
 CREATE PROCEDURE MM_spRequire_Save(IN MRowID VARCHAR(20), IN RequireID VARCHAR(30), IN RequireDate DATE, IN Memo1 VARCHAR(500),
     IN Memo2 VARCHAR(500), IN StageID VARCHAR(50), IN ObjectID VARCHAR(50), IN BranchID VARCHAR(10), IN TransID VARCHAR(10),
     IN DevShipper VARCHAR(100), IN DevReceiver VARCHAR(100), IN DevDriver VARCHAR(100), IN DevAddr VARCHAR(250), IN DevTel VARCHAR(50),
@@ -96,7 +97,7 @@ BEGIN
     DECLARE vNo VARCHAR(30) DEFAULT IFNULL(RequireID, '');
     IF iSave = 2 OR vID = '' THEN
         SET vID = PM_fnNewID();
-        IF IFNULL(IsAutoID, 0) THEN
+        IF IFNULL(IsAutoID, 0) AND vNo = '' THEN
             CALL AD_spTransCode_Get('MM_tblRequire', 'RequireID', TransID, FixedID, LenNo, IsFront, vNo);
         END IF;
         INSERT INTO MM_tblRequire (MRowID, RequireID, RequireDate, CreatorID) VALUES (vID, vNo, RequireDate, IFNULL(CreatorID, ''));
