@@ -568,6 +568,22 @@ Public Class OMTests
         Assert.Equal({"OF T8K5 T8K8 5400 0"}, Enumerable.Range(0, lines.RowCount).Select(Function(i) String.Join(" ", {"TransID", "AccountID", "OffAcctID", "BaseDeb", "BaseCrd"}.Select(Function(c) If(TypeOf lines.GetRowCellValue(i, c) Is Decimal, CDec(lines.GetRowCellValue(i, c)).ToString("0.##"), CStr(lines.GetRowCellValue(i, c)))))))
     End Sub
 
+    ' OF's second journal print (GJ2): the receipt's fee and its VAT against the vendor, without the product's line.
+    <Fact>
+    Public Sub Product_SecondJournalPrintShowsTheFeeAgainstTheVendor()
+        Dim screen = ProductDoc("OF", 1, "T8OF-6")
+        Materials(screen)
+        Save(screen)
+        Posted(screen)
+        OnDialog(Of Form)(Sub(f)
+                              Session.Enter(f, "JS_RadioGroup1", "GJ2")
+                              Session.Press(f, "btnPrint")
+                          End Sub, Sub() Session.Press(screen, "btnPrint"))
+        Dim lines = Session.Printed(Application.OpenForms.OfType(Of Welvotro.FR.FR_frmMaster).Last())
+        Assert.Contains(lines, Function(l) l.Split(" "c).Contains("627T8"))
+        Assert.DoesNotContain(lines, Function(l) l.Split(" "c).Contains("T8K5"))
+    End Sub
+
     ' OF's order picker on an order of two lines (100 at 90, 40 of it received; 30 in another colour at 20): each line pulled comes
     ' with its amount.
     <Fact>

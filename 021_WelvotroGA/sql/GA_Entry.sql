@@ -236,6 +236,13 @@ BEGIN
                 HAVING SUM(x.k * p.Amt) <> 0) g
           JOIN GA_tblEntry e ON e.MRowID = g.MRowID
           LEFT JOIN GA_tblEntryDev v ON v.MRowID = g.MRowID AND v.SessionID = '';
+        -- An outsourcing receipt's or return's fee and VAT against the outsourcer (its lines on the debt, with their offsets) make the
+        -- offset GC, which the second journal print of OF and OT (GJ2) asks for.
+        UPDATE GA_tblEntryDetail d JOIN GA_ttVch v ON v.MRowID = d.MRowID AND v.IsMod AND v.TransID IN ('OF', 'OT')
+          JOIN (SELECT DISTINCT t.MRowID, t.OffsetID FROM GA_tblEntryDetail t JOIN GA_ttVch x ON x.MRowID = t.MRowID
+                 WHERE t.SessionID = '' AND t.DebtID <> '' AND x.TransID IN ('OF', 'OT')) g ON g.MRowID = d.MRowID AND g.OffsetID = d.OffsetID
+           SET d.OffsetID = 'GC'
+         WHERE d.SessionID = '';
         CALL GA_spEntryPost_Debt();
     END IF;
     UPDATE GA_tblEntry e JOIN GA_ttVch v ON v.MRowID = e.MRowID
