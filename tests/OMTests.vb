@@ -470,7 +470,7 @@ Public Class OMTests
 
     ' A new receipt (OF) or return (OT) numbered id of the vendor's order T8OO-1 (40 of it received by T8OF-1), its header filled as
     ' its save asks, the order's lines loaded from the tools; the product's norm takes 2 of the fabric a piece.
-    Private Shared Function ProductDoc(code As String, mode As Integer, id As String, Optional more As String = Nothing) As Form
+    Private Shared Function ProductDoc(code As String, mode As Integer, id As String, Optional more As String = Nothing, Optional pull As Boolean = True) As Form
         Clear()
         Receipt()
         If more IsNot Nothing Then Exec(more)
@@ -486,12 +486,12 @@ Public Class OMTests
         Exec("REPLACE INTO IM_tblEntryItem (RowID, MRowID, MOMRowID, ItemID, QtyUM1, IsInput) VALUES ('T8OE1M', 'T8OE1', 'T8OO1', 'T8OM', 150, 0)")
         JS_dtAcct = Nothing
         Dim screen = Session.Open(code)
-        ProductFill(screen, code, id)
+        ProductFill(screen, code, id, pull)
         Return screen
     End Function
 
-    ' The header of a new document of the screen, numbered id (none: the automatic number), and the order's lines it takes.
-    Private Shared Sub ProductFill(screen As Form, code As String, id As String)
+    ' The header of a new document of the screen, numbered id (none: the automatic number), and (with pull) the order's lines it takes.
+    Private Shared Sub ProductFill(screen As Form, code As String, id As String, Optional pull As Boolean = True)
         Session.Press(screen, "btnAdd")
         Session.Enter(screen, "txtDocumentID", id)
         Session.Enter(screen, "slkObjectID", Vendor)
@@ -503,6 +503,7 @@ Public Class OMTests
         Session.Enter(screen, "cmbIEModeID", "T8" & code)
         Session.Enter(screen, "cmbPaymentID", "T8PT")
         Session.Enter(screen, "chkIsNoneVat", True)
+        If Not pull Then Return
         Session.Enter(screen, "txtMOID", "T8OO-1")
         Invoke(Session.Find(Of Control)(screen, "btnMOID"), "OnClick", EventArgs.Empty)
         Dim lines = Session.Find(Of GridView)(screen, "dgvItemF")
@@ -582,6 +583,27 @@ Public Class OMTests
         Dim lines = Session.Printed(Application.OpenForms.OfType(Of Welvotro.FR.FR_frmMaster).Last())
         Assert.Contains(lines, Function(l) l.Split(" "c).Contains("627T8"))
         Assert.DoesNotContain(lines, Function(l) l.Split(" "c).Contains("T8K5"))
+    End Sub
+
+    ' OF's labels (F10, F11): a label weighed on the vendor's order line comes in with the line's unit, its quantity in that unit
+    ' and its price (7 at 90), and the receipt saves with only its VAT code, accounts and materials chosen.
+    <Fact>
+    Public Sub Product_ALabelsLineTakesItsOrderLinesUnitAndPrice()
+        Dim screen = ProductDoc("OF", 1, "T8OF-7", Nothing, False)
+        Exec("REPLACE INTO SS_tblIdentityList (IdentityID, TransID, RdRowID, ItemID, QtyUM1) VALUES ('T8OL1', 'OF', 'T8OO1F', '" & Item & "', 7)")
+        Exec("REPLACE INTO SS_tmpIdentity (SessionID, IdentityID, TransID, RdRowID, StoreID, QtyUM1) VALUES ('T8OSS', 'T8OL1', 'OF', 'T8OO1F', 'T8OK', 7)")
+        Dim receipt = screen.GetType().GetProperty("List", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(screen)
+        receipt.SessionID = "T8OSS"
+        Invoke(screen, "SB_Load")
+        Dim lines = Session.Find(Of GridView)(screen, "dgvItemF")
+        For Each v In {"VatID=T8V10", "IvmAcctID=T8K5", "OffAcctID=T8K8"}
+            lines.SetRowCellValue(0, v.Split("="c)(0), v.Split("="c)(1))
+        Next
+        Materials(screen)
+        Save(screen)
+        Assert.Equal({"CAI 7 90 630"}, Rows("SELECT CONCAT(f.UMID, ' ', ROUND(f.QtyUM), ' ', ROUND(f.CostOM), ' ', ROUND(f.AmtBefVat)) FROM GA_tblEntry e JOIN MM_tblProductF f ON f.MRowID = e.MRowID WHERE e.DocumentID = 'T8OF-7'"))
+        Exec("DELETE FROM SS_tmpIdentity WHERE SessionID = 'T8OSS'")
+        Exec("DELETE FROM SS_tblIdentityList WHERE IdentityID = 'T8OL1'")
     End Sub
 
     ' OF's order picker on an order of two lines (100 at 90, 40 of it received; 30 in another colour at 20): each line pulled comes
