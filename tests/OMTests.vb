@@ -470,7 +470,7 @@ Public Class OMTests
 
     ' A new receipt (OF) or return (OT) numbered id of the vendor's order T8OO-1 (40 of it received by T8OF-1), its header filled as
     ' its save asks, the order's lines loaded from the tools; the product's norm takes 2 of the fabric a piece.
-    Private Shared Function ProductDoc(code As String, mode As Integer, id As String, Optional more As String = Nothing) As Form
+    Private Shared Function ProductDoc(code As String, mode As Integer, id As String, Optional more As String = Nothing, Optional pull As Boolean = True) As Form
         Clear()
         Receipt()
         If more IsNot Nothing Then Exec(more)
@@ -486,12 +486,12 @@ Public Class OMTests
         Exec("REPLACE INTO IM_tblEntryItem (RowID, MRowID, MOMRowID, ItemID, QtyUM1, IsInput) VALUES ('T8OE1M', 'T8OE1', 'T8OO1', 'T8OM', 150, 0)")
         JS_dtAcct = Nothing
         Dim screen = Session.Open(code)
-        ProductFill(screen, code, id)
+        ProductFill(screen, code, id, pull)
         Return screen
     End Function
 
-    ' The header of a new document of the screen, numbered id (none: the automatic number), and the order's lines it takes.
-    Private Shared Sub ProductFill(screen As Form, code As String, id As String)
+    ' The header of a new document of the screen, numbered id (none: the automatic number), and (with pull) the order's lines it takes.
+    Private Shared Sub ProductFill(screen As Form, code As String, id As String, Optional pull As Boolean = True)
         Session.Press(screen, "btnAdd")
         Session.Enter(screen, "txtDocumentID", id)
         Session.Enter(screen, "slkObjectID", Vendor)
@@ -503,6 +503,7 @@ Public Class OMTests
         Session.Enter(screen, "cmbIEModeID", "T8" & code)
         Session.Enter(screen, "cmbPaymentID", "T8PT")
         Session.Enter(screen, "chkIsNoneVat", True)
+        If Not pull Then Return
         Session.Enter(screen, "txtMOID", "T8OO-1")
         Invoke(Session.Find(Of Control)(screen, "btnMOID"), "OnClick", EventArgs.Empty)
         Dim lines = Session.Find(Of GridView)(screen, "dgvItemF")
@@ -533,6 +534,76 @@ Public Class OMTests
         Pick(reopened, "DocumentID", "T8OF-2")
         Assert.Equal(Item, CStr(Session.Find(Of GridView)(reopened, "dgvItemF").GetRowCellValue(0, "FItemID")))
         Assert.Equal("T8OM", CStr(Session.Find(Of GridView)(reopened, "dgvItemM").GetRowCellValue(0, "MItemID")))
+    End Sub
+
+    ' Lets the screen's worker post the document it saved (on the screen's thread).
+    Private Shared Sub Posted(screen As Form)
+        Dim id = Session.Find(Of Control)(screen, "txtMRowID").Text
+        For i = 1 To 100
+            Application.DoEvents()
+            If Rows("SELECT COUNT(*) FROM GA_tblEntryDetail WHERE MRowID = '" & id & "'")(0) <> "0" Then Exit Sub
+            Threading.Thread.Sleep(50)
+        Next
+    End Sub
+
+    ' OF: the receipt of the 60 left on the vendor's order puts them into the product's store (IM12) and, at their fee (60 at 90), on
+    ' their stock account against the work in progress (GA12).
+    <Fact>
+    Public Sub Product_PutsTheProductInItsStoreAndOnItsStockAccount()
+        Dim screen = ProductDoc("OF", 1, "T8OF-5")
+        Materials(screen)
+        Save(screen)
+        Posted(screen)
+        Dim stock = Session.Open("IM12")
+        Session.Find(Of Welvotro.AP.AP_ucPrintListed)(stock, "AP_ItemListed1").Text = Item
+        Session.Press(stock, "btnGrid")
+        Dim grid = Session.Find(Of GridView)(stock, "dgbGrid")
+        Assert.Equal({"T8OK 60 5400"}, Enumerable.Range(0, grid.RowCount).Select(Function(i) String.Join(" ", grid.GetRowCellValue(i, "StoreID"), CDec(grid.GetRowCellValue(i, "DQtyUM1")).ToString("0.##"), CDec(grid.GetRowCellValue(i, "DCostAmt")).ToString("0.##"))))
+        Dim ledger = Session.Open("GA12")
+        Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(ledger, "AP_PeriodDate1").Date1 = Today
+        Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(ledger, "AP_PeriodDate1").Date2 = Today
+        Dim accounts As Object = Session.Find(Of Control)(ledger, "AP_AcctListed1")
+        accounts.Text = "T8K5"
+        Session.Press(ledger, "btnGrid")
+        Dim lines = Session.Find(Of GridView)(ledger, "dgbGrid")
+        Assert.Equal({"OF T8K5 T8K8 5400 0"}, Enumerable.Range(0, lines.RowCount).Select(Function(i) String.Join(" ", {"TransID", "AccountID", "OffAcctID", "BaseDeb", "BaseCrd"}.Select(Function(c) If(TypeOf lines.GetRowCellValue(i, c) Is Decimal, CDec(lines.GetRowCellValue(i, c)).ToString("0.##"), CStr(lines.GetRowCellValue(i, c)))))))
+    End Sub
+
+    ' OF's second journal print (GJ2): the receipt's fee and its VAT against the vendor, without the product's line.
+    <Fact>
+    Public Sub Product_SecondJournalPrintShowsTheFeeAgainstTheVendor()
+        Dim screen = ProductDoc("OF", 1, "T8OF-6")
+        Materials(screen)
+        Save(screen)
+        Posted(screen)
+        OnDialog(Of Form)(Sub(f)
+                              Session.Enter(f, "JS_RadioGroup1", "GJ2")
+                              Session.Press(f, "btnPrint")
+                          End Sub, Sub() Session.Press(screen, "btnPrint"))
+        Dim lines = Session.Printed(Application.OpenForms.OfType(Of Welvotro.FR.FR_frmMaster).Last())
+        Assert.Contains(lines, Function(l) l.Split(" "c).Contains("627T8"))
+        Assert.DoesNotContain(lines, Function(l) l.Split(" "c).Contains("T8K5"))
+    End Sub
+
+    ' OF's labels (F10, F11): a label weighed on the vendor's order line comes in with the line's unit, its quantity in that unit
+    ' and its price (7 at 90), and the receipt saves with only its VAT code, accounts and materials chosen.
+    <Fact>
+    Public Sub Product_ALabelsLineTakesItsOrderLinesUnitAndPrice()
+        Dim screen = ProductDoc("OF", 1, "T8OF-7", Nothing, False)
+        Exec("REPLACE INTO SS_tblIdentityList (IdentityID, TransID, RdRowID, ItemID, QtyUM1) VALUES ('T8OL1', 'OF', 'T8OO1F', '" & Item & "', 7)")
+        Exec("REPLACE INTO SS_tmpIdentity (SessionID, IdentityID, TransID, RdRowID, StoreID, QtyUM1) VALUES ('T8OSS', 'T8OL1', 'OF', 'T8OO1F', 'T8OK', 7)")
+        Dim receipt = screen.GetType().GetProperty("List", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(screen)
+        receipt.SessionID = "T8OSS"
+        Invoke(screen, "SB_Load")
+        Dim lines = Session.Find(Of GridView)(screen, "dgvItemF")
+        For Each v In {"VatID=T8V10", "IvmAcctID=T8K5", "OffAcctID=T8K8"}
+            lines.SetRowCellValue(0, v.Split("="c)(0), v.Split("="c)(1))
+        Next
+        Materials(screen)
+        Save(screen)
+        Assert.Equal({"CAI 7 90 630"}, Rows("SELECT CONCAT(f.UMID, ' ', ROUND(f.QtyUM), ' ', ROUND(f.CostOM), ' ', ROUND(f.AmtBefVat)) FROM GA_tblEntry e JOIN MM_tblProductF f ON f.MRowID = e.MRowID WHERE e.DocumentID = 'T8OF-7'"))
+        Exec("DELETE FROM SS_tmpIdentity WHERE SessionID = 'T8OSS'")
+        Exec("DELETE FROM SS_tblIdentityList WHERE IdentityID = 'T8OL1'")
     End Sub
 
     ' OF's order picker on an order of two lines (100 at 90, 40 of it received; 30 in another colour at 20): each line pulled comes
