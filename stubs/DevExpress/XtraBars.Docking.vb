@@ -82,6 +82,10 @@ Namespace DevExpress.XtraBars.Docking
             AddHandler _caption.Click, Sub(s, e) OnCaptionClick()
             Width = 200
         End Sub
+        Protected Overrides Sub Dispose(disposing As Boolean)
+            If disposing Then _tip.Dispose()
+            MyBase.Dispose(disposing)
+        End Sub
 
         Public ReadOnly Property ControlContainer As ControlContainer
             Get

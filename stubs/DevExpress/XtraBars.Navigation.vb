@@ -182,7 +182,7 @@ Namespace DevExpress.XtraBars.Navigation
         End Sub
         Friend Sub RefreshItems()
             SuspendLayout()
-            Controls.Clear()
+            For Each c In Controls.Cast(Of Control).ToArray() : c.Dispose() : Next
             For Each it In Items
                 If Not it.Visible Then Continue For
                 Dim item = it

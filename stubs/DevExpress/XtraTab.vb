@@ -140,6 +140,10 @@ Namespace DevExpress.XtraTab
             TabPages = New XtraTabPageCollection(Me)
             CustomHeaderButtons = New CustomHeaderButtonCollection(Me)
         End Sub
+        Protected Overrides Sub Dispose(disposing As Boolean)
+            If disposing Then _tip.Dispose()
+            MyBase.Dispose(disposing)
+        End Sub
 
         Public Property SelectedTabPage As XtraTabPage
             Get
@@ -247,7 +251,7 @@ Namespace DevExpress.XtraTab
                 _buttonBar = New FlowLayoutPanel With {.AutoSize = True, .AutoSizeMode = AutoSizeMode.GrowAndShrink, .WrapContents = False, .Margin = System.Windows.Forms.Padding.Empty, .Padding = System.Windows.Forms.Padding.Empty}
                 AddHandler _buttonBar.SizeChanged, Sub() PlaceHeaderButtons()
             End If
-            _buttonBar.Controls.Clear()
+            For Each c In _buttonBar.Controls.Cast(Of Control).ToArray() : c.Dispose() : Next
             For Each b As CustomHeaderButton In CustomHeaderButtons
                 If Not b.Visible Then Continue For
                 Dim img = If(b.ImageOptions.Image, b.Image)

@@ -173,7 +173,7 @@ Namespace FastReport.DevComponents.DotNetBar
 
         Friend Sub Rebuild()
             SuspendLayout()
-            MyBase.Items.Clear()
+            DropItems(MyBase.Items)
             For Each item In Items
                 Watch(item)
                 If Not item.Visible Then Continue For
@@ -198,6 +198,15 @@ Namespace FastReport.DevComponents.DotNetBar
                 MyBase.Items.Add(strip)
             Next
             ResumeLayout()
+        End Sub
+
+        ' Mono keeps the window of a drop-down whose item is only cleared or disposed: each rebuild lets the old ones go.
+        Private Shared Sub DropItems(items As ToolStripItemCollection)
+            For Each old In items.Cast(Of ToolStripItem).ToArray()
+                Dim drop = TryCast(old, ToolStripDropDownItem)
+                If drop IsNot Nothing AndAlso drop.HasDropDownItems Then DropItems(drop.DropDownItems) : drop.DropDown.Dispose()
+                old.Dispose()
+            Next
         End Sub
 
         Private Sub AddSubItems(target As ToolStripItemCollection, parent As BaseItem)
@@ -279,7 +288,7 @@ Namespace FastReport.Preview
         Friend Sub ShowReport(report As Report)
             _report = report
             _pages.SuspendLayout()
-            _pages.Controls.Clear()
+            For Each c In _pages.Controls.Cast(Of Control).ToArray() : c.Dispose() : Next
             Dim font As New Font(Me.Font.FontFamily, Me.Font.Size * _zoom)
             Dim shown As New List(Of Control)
             For Each b In report.Prepared
