@@ -30,7 +30,14 @@ Namespace DevExpress.Utils
     ''' Tool tips for controls; GetActiveObjectInfo lets the code supply the text under the mouse.
     Partial Public Class ToolTipController
         Inherits Component
-        Private ReadOnly _tip As New ToolTip
+        Private _tipMade As ToolTip
+        ' Made when first used: under Mono a ToolTip holds a window from the start, and most never show one.
+        Private ReadOnly Property _tip As ToolTip
+            Get
+                If _tipMade Is Nothing Then _tipMade = New ToolTip
+                Return _tipMade
+            End Get
+        End Property
         Public ReadOnly Property Appearance As New AppearanceObject
         Public ReadOnly Property AppearanceTitle As New AppearanceObject
         Public Property AllowHtmlText As Boolean
@@ -93,7 +100,7 @@ Namespace DevExpress.Utils
             If e.Info IsNot Nothing AndAlso Not String.IsNullOrEmpty(e.Info.Text) Then _tip.Show(e.Info.Text, c, p.X + 12, p.Y + 12, AutoPopDelay)
         End Sub
         Protected Overrides Sub Dispose(disposing As Boolean)
-            If disposing Then _tip.Dispose()
+            If disposing AndAlso _tipMade IsNot Nothing Then _tipMade.Dispose()
             MyBase.Dispose(disposing)
         End Sub
     End Class

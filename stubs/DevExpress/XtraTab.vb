@@ -126,7 +126,14 @@ Namespace DevExpress.XtraTab
         Implements ISupportInitialize
         Private _prev As XtraTabPage, _pending As XtraTabPage, _syncing As Boolean
         Private _buttonBar As FlowLayoutPanel
-        Private ReadOnly _tip As New ToolTip
+        Private _tipMade As ToolTip
+        ' Made when first used: under Mono a ToolTip holds a window from the start, and most never show one.
+        Private ReadOnly Property _tip As ToolTip
+            Get
+                If _tipMade Is Nothing Then _tipMade = New ToolTip
+                Return _tipMade
+            End Get
+        End Property
         Public Event SelectedPageChanged As TabPageChangedEventHandler
         Public Event CustomHeaderButtonClick As CustomHeaderButtonEventHandler
         Public Shadows ReadOnly Property TabPages As XtraTabPageCollection
@@ -141,7 +148,7 @@ Namespace DevExpress.XtraTab
             CustomHeaderButtons = New CustomHeaderButtonCollection(Me)
         End Sub
         Protected Overrides Sub Dispose(disposing As Boolean)
-            If disposing Then _tip.Dispose()
+            If disposing AndAlso _tipMade IsNot Nothing Then _tipMade.Dispose()
             MyBase.Dispose(disposing)
         End Sub
 
