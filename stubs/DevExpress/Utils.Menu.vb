@@ -30,14 +30,8 @@ Namespace DevExpress.Utils
     ''' Tool tips for controls; GetActiveObjectInfo lets the code supply the text under the mouse.
     Partial Public Class ToolTipController
         Inherits Component
-        Private _tipMade As ToolTip
         ' Made when first used: under Mono a ToolTip holds a window from the start, and most never show one.
-        Private ReadOnly Property _tip As ToolTip
-            Get
-                If _tipMade Is Nothing Then _tipMade = New ToolTip
-                Return _tipMade
-            End Get
-        End Property
+        Private ReadOnly _tip As New Lazy(Of ToolTip)
         Public ReadOnly Property Appearance As New AppearanceObject
         Public ReadOnly Property AppearanceTitle As New AppearanceObject
         Public Property AllowHtmlText As Boolean
@@ -64,21 +58,21 @@ Namespace DevExpress.Utils
         End Sub
         Public Shared ReadOnly Property DefaultController As New ToolTipController
         Public Sub SetToolTip(c As Control, text As String)
-            _tip.SetToolTip(c, text)
+            _tip.Value.SetToolTip(c, text)
         End Sub
         Public Sub SetTitle(c As Control, title As String)
         End Sub
         Public Sub SetToolTipIconType(c As Control, t As ToolTipIconType)
         End Sub
         Public Sub SetSuperTip(c As Control, tip As SuperToolTip)
-            If tip IsNot Nothing Then _tip.SetToolTip(c, tip.ToString())
+            If tip IsNot Nothing Then _tip.Value.SetToolTip(c, tip.ToString())
         End Sub
         Public Sub ShowHint(text As String)
             ShowHint(text, Control.MousePosition)
         End Sub
         Public Sub ShowHint(text As String, location As Point)
             Dim f = Form.ActiveForm
-            If f IsNot Nothing Then _tip.Show(text, f, f.PointToClient(location), AutoPopDelay)
+            If f IsNot Nothing Then _tip.Value.Show(text, f, f.PointToClient(location), AutoPopDelay)
         End Sub
         Public Sub ShowHint(text As String, title As String)
             ShowHint(If(String.IsNullOrEmpty(title), text, title & Environment.NewLine & text))
@@ -91,16 +85,16 @@ Namespace DevExpress.Utils
         End Sub
         Public Sub HideHint()
             Dim f = Form.ActiveForm
-            If f IsNot Nothing Then _tip.Hide(f)
+            If f IsNot Nothing Then _tip.Value.Hide(f)
         End Sub
         ''' Asks the GetActiveObjectInfo handlers what to show for a control at a point, and shows it.
         Public Sub ShowFor(c As Control, p As Point)
             Dim e As New ToolTipControllerGetActiveObjectInfoEventArgs(c, Nothing, p)
             RaiseEvent GetActiveObjectInfo(Me, e)
-            If e.Info IsNot Nothing AndAlso Not String.IsNullOrEmpty(e.Info.Text) Then _tip.Show(e.Info.Text, c, p.X + 12, p.Y + 12, AutoPopDelay)
+            If e.Info IsNot Nothing AndAlso Not String.IsNullOrEmpty(e.Info.Text) Then _tip.Value.Show(e.Info.Text, c, p.X + 12, p.Y + 12, AutoPopDelay)
         End Sub
         Protected Overrides Sub Dispose(disposing As Boolean)
-            If disposing AndAlso _tipMade IsNot Nothing Then _tipMade.Dispose()
+            If disposing AndAlso _tip.IsValueCreated Then _tip.Value.Dispose()
             MyBase.Dispose(disposing)
         End Sub
     End Class

@@ -318,3 +318,15 @@ Namespace DevExpress.Utils
         Public Property AllowHtmlText As DefaultBoolean
     End Class
 End Namespace
+
+Namespace DevExpress
+    Friend Module ControlsHelper
+        ''' Disposes a container's child controls before it builds them again: Mono keeps the window of a control
+        ''' that is only removed, so each rebuild left its old ones in the X server.
+        Friend Sub DisposeControls(parent As Control)
+            For Each c In parent.Controls.Cast(Of Control).ToArray()
+                c.Dispose()
+            Next
+        End Sub
+    End Module
+End Namespace

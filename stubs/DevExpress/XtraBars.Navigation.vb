@@ -182,7 +182,7 @@ Namespace DevExpress.XtraBars.Navigation
         End Sub
         Friend Sub RefreshItems()
             SuspendLayout()
-            For Each c In Controls.Cast(Of Control).ToArray() : c.Dispose() : Next
+            DisposeControls(Me)
             For Each it In Items
                 If Not it.Visible Then Continue For
                 Dim item = it

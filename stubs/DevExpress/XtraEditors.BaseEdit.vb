@@ -583,10 +583,7 @@ Namespace DevExpress.XtraEditors
         Private Sub BuildButtons()
             If _buttonPanel Is Nothing Then Return
             _buttonPanel.SuspendLayout()
-            For Each c As Control In _buttonPanel.Controls.Cast(Of Control).ToList()
-                c.Dispose()
-            Next
-            _buttonPanel.Controls.Clear()
+            DisposeControls(_buttonPanel)
             For Each b In Properties.Buttons
                 If Not b.Visible Then Continue For
                 Dim btn As New Button With {.Text = ButtonText(b), .Tag = b, .Enabled = b.Enabled, .Margin = Padding.Empty, .Padding = Padding.Empty, .TabStop = False, .FlatStyle = FlatStyle.Flat, .Font = New Font(Control.DefaultFont.FontFamily, 7.0F),

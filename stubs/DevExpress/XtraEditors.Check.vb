@@ -153,7 +153,7 @@ Namespace DevExpress.XtraEditors
             End If
             _built = items
             _panel.SuspendLayout()
-            For Each c In _panel.Controls.Cast(Of Control).ToArray() : c.Dispose() : Next
+            DisposeControls(_panel)
             _panel.ColumnStyles.Clear()
             _panel.RowStyles.Clear()
             Dim n = Math.Max(1, items.Count)

@@ -128,7 +128,7 @@ Namespace DevExpress.XtraEditors
             End Set
         End Property
         Private Sub BuildHeader(sender As Object, e As EventArgs)
-            For Each c In _header.Controls.Cast(Of Control).ToArray() : c.Dispose() : Next
+            DisposeControls(_header)
             For Each b In CustomHeaderButtons
                 Dim gb = TryCast(b, ButtonsPanelControl.GroupBoxButton)
                 If gb IsNot Nothing AndAlso Not gb.Visible Then Continue For

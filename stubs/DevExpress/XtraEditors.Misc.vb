@@ -51,7 +51,7 @@ Namespace DevExpress.XtraEditors
             Bind()
         End Sub
         Private Sub Build()
-            For Each c In _flow.Controls.Cast(Of Control).ToArray() : c.Dispose() : Next
+            DisposeControls(_flow)
             Dim add = Sub(b As NavigatorButton, t As String, act As Action)
                           If Not b.Visible Then Return
                           Dim btn As New Button With {.Text = t, .Width = 24, .Height = 20, .Margin = New Padding(0), .TabStop = False, .Enabled = b.Enabled}

@@ -145,7 +145,7 @@ Namespace DevExpress.XtraNavBar
 
         Friend Sub RefreshGroups()
             SuspendLayout()
-            For Each c In _buttons.Controls.Cast(Of Control).ToArray() : c.Dispose() : Next
+            DisposeControls(_buttons)
             For Each grp In Groups
                 If Not grp.Visible Then Continue For
                 Dim g = grp

@@ -126,14 +126,8 @@ Namespace DevExpress.XtraTab
         Implements ISupportInitialize
         Private _prev As XtraTabPage, _pending As XtraTabPage, _syncing As Boolean
         Private _buttonBar As FlowLayoutPanel
-        Private _tipMade As ToolTip
         ' Made when first used: under Mono a ToolTip holds a window from the start, and most never show one.
-        Private ReadOnly Property _tip As ToolTip
-            Get
-                If _tipMade Is Nothing Then _tipMade = New ToolTip
-                Return _tipMade
-            End Get
-        End Property
+        Private ReadOnly _tip As New Lazy(Of ToolTip)
         Public Event SelectedPageChanged As TabPageChangedEventHandler
         Public Event CustomHeaderButtonClick As CustomHeaderButtonEventHandler
         Public Shadows ReadOnly Property TabPages As XtraTabPageCollection
@@ -148,7 +142,7 @@ Namespace DevExpress.XtraTab
             CustomHeaderButtons = New CustomHeaderButtonCollection(Me)
         End Sub
         Protected Overrides Sub Dispose(disposing As Boolean)
-            If disposing AndAlso _tipMade IsNot Nothing Then _tipMade.Dispose()
+            If disposing AndAlso _tip.IsValueCreated Then _tip.Value.Dispose()
             MyBase.Dispose(disposing)
         End Sub
 
@@ -258,14 +252,14 @@ Namespace DevExpress.XtraTab
                 _buttonBar = New FlowLayoutPanel With {.AutoSize = True, .AutoSizeMode = AutoSizeMode.GrowAndShrink, .WrapContents = False, .Margin = System.Windows.Forms.Padding.Empty, .Padding = System.Windows.Forms.Padding.Empty}
                 AddHandler _buttonBar.SizeChanged, Sub() PlaceHeaderButtons()
             End If
-            For Each c In _buttonBar.Controls.Cast(Of Control).ToArray() : c.Dispose() : Next
+            DisposeControls(_buttonBar)
             For Each b As CustomHeaderButton In CustomHeaderButtons
                 If Not b.Visible Then Continue For
                 Dim img = If(b.ImageOptions.Image, b.Image)
                 Dim btn As New Button With {.Text = b.Caption, .Image = img, .Enabled = b.Enabled, .AutoSize = True, .Height = 20, .Margin = New System.Windows.Forms.Padding(1, 0, 1, 0), .Tag = b}
                 If String.IsNullOrEmpty(b.Caption) AndAlso img Is Nothing Then btn.Text = If(String.IsNullOrEmpty(b.ToolTip), "...", b.ToolTip)
                 btn.Font = New Font(Font.FontFamily, 7.5!)
-                _tip.SetToolTip(btn, b.ToolTip)
+                _tip.Value.SetToolTip(btn, b.ToolTip)
                 AddHandler btn.Click, Sub(s, e) RaiseHeaderButtonClick(DirectCast(DirectCast(s, Button).Tag, CustomHeaderButton))
                 _buttonBar.Controls.Add(btn)
             Next
