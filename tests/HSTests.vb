@@ -17,6 +17,7 @@ Public Class HSTests
             Exec("DELETE FROM " & t & " WHERE EmpRowID LIKE 'HST%'")
         Next
         Exec("DELETE FROM HT_tblItemDetail WHERE MRowID LIKE 'HST%'") : Exec("DELETE FROM HT_tblItem WHERE MRowID LIKE 'HST%'")
+        Exec("DELETE FROM HT_tblItemEmp WHERE MRowID LIKE 'HST%'")
     End Sub
 
     Private Shared Sub Exec(sql As String)
@@ -142,6 +143,21 @@ Public Class HSTests
         Dim report = Session.Open("HS34")
         Session.Press(report, "btnGrid")
         Assert.Equal("HST1=460000", Cells(Session.Find(Of GridView)(report, "dgbGrid"), "SalaryAmt"))
+    End Sub
+
+    ' HS98 with two rate sheets (HTP) of the period for the series, HST1's at 2,300 and HST2's at 1,500: each one's 100 pieces are
+    ' paid at his own sheet's rate.
+    <Fact>
+    Public Sub MasterCalc_PaysEachEmployeeHisOwnSheetsRate()
+        Staff()
+        Dim p = "'" & JS_PeriodID & "'"
+        Exec("INSERT INTO HT_tblItem (MRowID, MenuID, BranchID, PeriodID, PeriodID1, PeriodID2, WorkDate) SELECT 'HSTI', 'HT22', 'CN01', " & p & ", '', '', p.Date2 " &
+             "FROM AD_tblPeriodList p WHERE p.PeriodID = " & p & " UNION ALL SELECT 'HSTR', 'HTP', 'CN01', '', " & p & ", " & p & ", NULL UNION ALL SELECT 'HSTQ', 'HTP', 'CN01', '', " & p & ", " & p & ", NULL")
+        Exec("INSERT INTO HT_tblItemDetail (MRowID, EmpRowID, SeriesID, QtyUM, Price1) VALUES ('HSTI', 'HST1', 'HSTS', 100, 0), ('HSTI', 'HST2', 'HSTS', 100, 0), " &
+             "('HSTR', '', 'HSTS', 0, 2300), ('HSTQ', '', 'HSTS', 0, 1500)")
+        Exec("INSERT INTO HT_tblItemEmp (MRowID, EmpRowID) VALUES ('HSTR', 'HST1'), ('HSTQ', 'HST2')")
+        Run(Of Welvotro.HS.HS_frmMaster_Calc)("HS98")
+        Assert.Equal("230000 150000", Amount("HS_tblSalary", "SalaryAmt2", "EmpRowID = 'HST1'") & " " & Amount("HS_tblSalary", "SalaryAmt2", "EmpRowID = 'HST2'"))
     End Sub
 
     ' HSV then HS93: the advance amount set for HST1 is what the advance run pays him; HST2, with none, gets his basic pay's share

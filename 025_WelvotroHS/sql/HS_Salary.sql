@@ -149,7 +149,8 @@ DELIMITER //
 -- the days employed in the period (from entry or to leaving, on the standard days), the dependants for tax (HR_tblEmpFamily.IsPIT);
 -- from HI's setup the employee's shares of the insurance, on the insurance pay up to each cap; from HS's own slips the advances paid
 -- and the loan repayments of the period; from HT the piece pay SalaryAmt2, the period's pieces (HT_spItemLines) each at the rate that HT92's
--- check finds for it (HT_spViewCheck22: the latest rate sheet, HTP, in force with its item, series and step). Net pay RemainAmt = income -
+-- check finds for it (HT_spViewCheck22: the latest rate sheet, HTP, in force with its item, series and step), a sheet whose staff names the
+-- employee before one that names no staff, and none whose staff leaves him out. Net pay RemainAmt = income -
 -- insurance - union fee - income tax - advances.
 CREATE PROCEDURE HS_spMaster_Calc(IN SessionID VARCHAR(20), IN BranchID VARCHAR(10), IN DepartID VARCHAR(50), IN PeriodID VARCHAR(10),
     IN EmpID VARCHAR(20), IN UserID VARCHAR(20))
@@ -180,8 +181,10 @@ BEGIN
         ADD AdvanceAmt DECIMAL(18,2) NOT NULL DEFAULT 0, ADD SalaryAmt2 DECIMAL(18,2) NOT NULL DEFAULT 0;
     CALL HT_spItemLines('', '', '', vDate1, vDate2);
     UPDATE HS_tmpCalc c SET c.SalaryAmt2 = (SELECT IFNULL(ROUND(SUM(l.QtyUM * IFNULL((SELECT x.Price1 FROM HT_tblItem p JOIN HT_tblItemDetail x ON x.MRowID = p.MRowID
+        LEFT JOIN HT_tblItemEmp m ON m.MRowID = p.MRowID AND m.EmpRowID = l.EmpRowID
         WHERE p.MenuID = 'HTP' AND x.ItemID = l.ItemID AND x.SeriesID = l.SeriesID AND x.StepID = l.StepID
-          AND PeriodID BETWEEN p.PeriodID1 AND IF(p.PeriodID2 = '', PeriodID, p.PeriodID2) ORDER BY p.PeriodID1 DESC LIMIT 1), 0)), 0), 0)
+          AND (m.EmpRowID IS NOT NULL OR NOT EXISTS (SELECT 1 FROM HT_tblItemEmp n WHERE n.MRowID = p.MRowID))
+          AND PeriodID BETWEEN p.PeriodID1 AND IF(p.PeriodID2 = '', PeriodID, p.PeriodID2) ORDER BY m.EmpRowID IS NULL, p.PeriodID1 DESC LIMIT 1), 0)), 0), 0)
         FROM HT_tmpItemLine l WHERE l.EmpRowID = c.EmpRowID);
     DROP TEMPORARY TABLE IF EXISTS HT_tmpItemLine;
     UPDATE HS_tmpCalc c SET c.WorkDayO = IF(c.DaysIn >= vDays, c.DayStd, ROUND(c.DayStd * GREATEST(c.DaysIn, 0) / vDays, 1));
