@@ -628,6 +628,21 @@ Public Class HTTests
                      Enumerable.Range(0, grid.RowCount).Select(Function(i) CDate(grid.GetRowCellValue(i, "WorkDate")).ToString("dd") & ":" & CStr(grid.GetRowCellValue(i, "WorkHourT"))))
     End Sub
 
+    ' HT68's year option (Giờ TC/Năm) greys Date1 and counts from January 1 of Date2's year: HTT1's hour on January 1 and his 6 this month make 7.
+    <Fact>
+    Public Sub TimeRule_YearCountsFromTheYearsFirstDay()
+        Rows()
+        Exec("INSERT INTO HT_tblTime (MRowID, MenuID, DepartID) VALUES ('HTTR1', 'HTV', 'HTTD')")
+        Exec("INSERT INTO HT_tblTimeDetail (MRowID, EmpRowID, ShiftID, WorkDate, WorkHour1, WorkHourT1) VALUES ('HTTR1', 'HTT1', 'HTT8', '" &
+             Day1.Year & "-01-01', 9, 1), ('HTTR1', 'HTT1', 'HTT8', '" & Day1.AddDays(1).ToString("yyyy-MM-dd") & "', 14, 6)")
+        Dim screen = Session.Open("HT68")
+        Session.Enter(screen, "optGroup", CByte(4))
+        Assert.False(Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date1Enable)
+        Session.Press(screen, "btnGrid")
+        Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
+        Assert.Equal({"HTT1:7.00"}, Enumerable.Range(0, grid.RowCount).Select(Function(i) grid.GetRowCellValue(i, "EmpID") & ":" & CStr(grid.GetRowCellValue(i, "WorkHourT"))))
+    End Sub
+
     ' HT91's detail page shows the time lines of the employee focused on its list, HTT1's four.
     <Fact>
     Public Sub ViewCheck_DetailShowsTheEmployeesTimeLines()

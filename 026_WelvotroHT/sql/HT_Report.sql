@@ -77,10 +77,12 @@ END //
 
 -- HT68: each employee's overtime hours (the time lines' WorkHourT1 + WorkHourT2) a day (iRule 1), week (2), month (3) or year (4), where he
 -- worked some, and his runs of more than 6 working days in a row (5): from the first day (WorkDate) to the last (Date2), with the days worked.
+-- The month counts whole months (from Date1's first day to Date2's month's last), the year from January 1 of Date2's year to Date2.
 CREATE PROCEDURE HT_rpt68TimeRule(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(250), IN EmpID VARCHAR(250), IN UserID VARCHAR(20),
     IN iRule TINYINT, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    CALL HT_spTimeLines(SessionID, DepartID, EmpID, Date1, Date2);
+    CALL HT_spTimeLines(SessionID, DepartID, EmpID, CASE iRule WHEN 3 THEN Date1 - INTERVAL DAYOFMONTH(Date1) - 1 DAY WHEN 4 THEN MAKEDATE(YEAR(Date2), 1) ELSE Date1 END,
+                        IF(iRule = 3, LAST_DAY(Date2), Date2));
     DROP TEMPORARY TABLE IF EXISTS HT_tmpOut;
     CREATE TEMPORARY TABLE HT_tmpOut AS
     SELECT t.EmpID, t.EmpName, t.DepartName, MIN(q.WorkDate) AS WorkDate, MAX(q.WorkDate) AS Date2, COUNT(*) AS WorkDay, SUM(q.WorkHourT) AS WorkHourT,

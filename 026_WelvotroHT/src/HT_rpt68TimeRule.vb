@@ -164,7 +164,7 @@ Public Class HT_rpt68TimeRule
         Print(3)
     End Sub
 
-    Private Sub optRule_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub optRule_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optRules.ValueChanged
         Select Case optRules.Value
             Case 1, 2, 5, 6
                 With AP_PeriodDate1
