@@ -149,7 +149,29 @@ Public Class ADTests
         Assert.Equal(isApp, trans.IsApp)
         grid = Session.Find(Of GridView)(Session.Open("ADT"), "dgvTrans")
         Assert.Equal(isApp, CBool(grid.GetRowCellValue(row, "IsApp")))
+        ' A kind with no setup of its own (PO) keeps the number it had before the save.
+        Assert.Equal("PO" & Today.ToString("yyMM") & "-", NumberOf("PO", ""))
     End Sub
+
+    <Fact>
+    Public Sub TransCode_TakesTheCustomPartOfTheNumber()
+        With JS_SVR
+            .SqlCmdType = CommandType.Text
+            .SqlParaClear()
+            .SqlText = "REPLACE INTO AD_tblTransSetup (TransID, CodeID, AutoText) VALUES ('SO', 'SO', '[Branch]|[Custom]|-|####');" &
+                       "REPLACE INTO AD_tblTransCZ (TransID, CustomID, CodeID) VALUES ('SO', '1', 'SOM')"
+            .ExecNonTrans()
+        End With
+        Assert.Equal("SOM-", NumberOf("SO", "1"))
+        Assert.Equal("SO-", NumberOf("SO", "0"))
+    End Sub
+
+    ''' <summary>The fixed part of the number that a voucher of the kind gets, as its screen asks for it.</summary>
+    Private Shared Function NumberOf(trans As String, custom As String) As String
+        Dim code As New Welvotro.AP.AD_clsTransCode With {.TransID = trans, .EntryDate = Today, .DataID = 1, .BranchID = JS_BranchID, .Custom = custom}
+        code.GetFixedID()
+        Return code.FixedID
+    End Function
 
     <Fact>
     Public Sub AppList_SavesARuleWithItsApproverAndItComesBackOnReopen()

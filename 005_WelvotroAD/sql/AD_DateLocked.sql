@@ -23,6 +23,14 @@ CREATE TABLE AD_tblTransSetup (
     AutoText VARCHAR(50) NOT NULL DEFAULT ''
 );
 
+-- A number's [Custom] part (AD_clsTransCode): the code of a transaction's custom value (SO, PO: "1" with the parent box ticked).
+CREATE TABLE AD_tblTransCZ (
+    TransID  VARCHAR(10) NOT NULL,
+    CustomID VARCHAR(20) NOT NULL,
+    CodeID   VARCHAR(10) NOT NULL DEFAULT '',
+    PRIMARY KEY (TransID, CustomID)
+);
+
 -- iLocked 0: open; 1: open from iDate1 days before today to iDate2 days after it; 2: closed.
 CREATE TABLE AD_tblDateLocked (
     RowID     VARCHAR(20) NOT NULL,
@@ -96,12 +104,13 @@ BEGIN
               FROM AD_tblSetup s LIMIT 1) w;
 END //
 
--- Every transaction with its setup (the defaults where none is saved).
+-- Every transaction with its setup (where none is saved, the code and pattern that AD_clsTransCode numbers it by).
 CREATE PROCEDURE AD_spTransSetup_Load(IN LangID VARCHAR(5))
 BEGIN
     SELECT t.TransID, IF(LangID = 'EG' AND t.TransName2 <> '', t.TransName2, t.TransName1) AS TransName, t.ModuleID, t.IsTrans,
-           IFNULL(s.CodeID, '') AS CodeID, IFNULL(s.iData, 1) AS iData, IFNULL(s.IsAuto, TRUE) AS IsAuto, IFNULL(s.IsApp, TRUE) AS IsApp,
-           IFNULL(s.iMsg, 1) AS iMsg, IFNULL(s.iLoad, 0) AS iLoad, IFNULL(s.iInherit, 0) AS iInherit, IFNULL(s.AutoText, '') AS AutoText
+           IFNULL(s.CodeID, t.TransID) AS CodeID, IFNULL(s.iData, 1) AS iData, IFNULL(s.IsAuto, TRUE) AS IsAuto, IFNULL(s.IsApp, TRUE) AS IsApp,
+           IFNULL(s.iMsg, 1) AS iMsg, IFNULL(s.iLoad, 0) AS iLoad, IFNULL(s.iInherit, 0) AS iInherit,
+           IFNULL(s.AutoText, '[Branch]|[Trans]|[Data]|[yyMM]|-|####') AS AutoText
       FROM AD_tblTransList t
       LEFT JOIN AD_tblTransSetup s ON s.TransID = t.TransID
      ORDER BY t.ModuleID, t.iRow, t.TransID;
