@@ -1140,4 +1140,24 @@ Public Class IMTests
         Assert.Contains(shown, Function(t) t.StartsWith(Item & " Hàng chuyển thử   KG 10 12"))
         Assert.Contains(shown, Function(t) t.StartsWith("T9MSG Nhóm hạn mức   KG 100 120"))
     End Sub
+
+    ' Two sheets ticked and printed together: each sheet's store above its own line.
+    <Fact>
+    Public Sub SafetyStock_PrintsEachTickedSheetUnderItsOwnHeader()
+        Clear()
+        Exec("DELETE FROM IM_tblSafetyStockItem WHERE MRowID IN ('T9MSS', 'T9MST')")
+        Exec("REPLACE INTO IM_tblSafetyStock (MRowID, MenuID, StoreID, BranchID, Date1, Date2) VALUES ('T9MSS', 'IML', '" & S1 & "', '" & JS_BranchID & "', CURDATE(), CURDATE()), " &
+             "('T9MST', 'IML', '" & S2 & "', '" & JS_BranchID & "', CURDATE(), CURDATE())")
+        Exec("INSERT INTO IM_tblSafetyStockItem (MRowID, ItemID, UMID, MinQty, MaxQty) VALUES ('T9MSS', '" & Item & "', 'KG', 10, 12), ('T9MST', '" & Item & "', 'KG', 20, 24)")
+        Dim screen = Session.Open("IML")
+        Dim list = Session.Find(Of GridView)(screen, "dgvList")
+        list.ClearSelection()
+        For Each i In Enumerable.Range(0, list.RowCount).Where(Function(r) {"T9MSS", "T9MST"}.Contains(CStr(list.GetRowCellValue(r, "MRowID"))))
+            list.SelectRow(i)
+        Next
+        Session.Press(Session.Find(Of Control)(screen, "JS_ActionBar1"), "btnPrint")
+        Dim shown = Session.Printed(screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Last())
+        Assert.Equal({"Kho: Kho một", Item & " Hàng chuyển thử   KG 10 12 0 0", "Kho: Kho hai", Item & " Hàng chuyển thử   KG 20 24 0 0"},
+                     shown.Where(Function(t) t.StartsWith("Kho: ") OrElse t.StartsWith(Item)).Select(Function(t) If(t.StartsWith(Item), t, t.Substring(0, 12))))
+    End Sub
 End Class

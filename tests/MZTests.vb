@@ -309,4 +309,21 @@ Public Class MZTests
         Assert.Contains(shown, Function(t) t.Contains("Diễn giải: T9Z"))
         Assert.Contains(shown, Function(t) t.StartsWith(Product & " Áo thử   CAI 10 5 2 17"))
     End Sub
+
+    ' Two lists ticked and printed together: each list's period above its own line.
+    <Fact>
+    Public Sub InputUnit_PrintsEachTickedListUnderItsOwnHeader()
+        Clear()
+        Exec("INSERT INTO MZ_tblInputUnit (MRowID, BranchID, PeriodID, Memo1) VALUES ('T9ZI1', '" & JS_BranchID & "', '2026/07', 'T9Z'), ('T9ZI2', '" & JS_BranchID & "', '2026/08', 'T9Z')")
+        Exec("INSERT INTO MZ_tblInputUnitItem (MRowID, ItemID, CostAmt1, CostAmt2, CostAmt7) VALUES ('T9ZI1', '" & Product & "', 10, 5, 2), ('T9ZI2', '" & Product & "', 20, 5, 2)")
+        Dim screen = Session.Open("MZ12")
+        Dim list = Session.Find(Of JS_GridView)(screen, "dgvList")
+        For Each i In Enumerable.Range(0, list.RowCount).Where(Function(r) CStr(list.GetRowCellValue(r, "Memo1")) = "T9Z")
+            list.CheckSelection.SelectRow(i, True)
+        Next
+        Session.Press(Session.Find(Of Control)(screen, "JS_ActionBar1"), "btnPrint")
+        Dim shown = Session.Printed(screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Last())
+        Assert.Equal({"Kỳ: 2026/07", Product & " Áo thử   CAI 10 5 2 17", "Kỳ: 2026/08", Product & " Áo thử   CAI 20 5 2 27"},
+                     shown.Where(Function(t) t.StartsWith("Kỳ: ") OrElse t.StartsWith(Product)).Select(Function(t) If(t.StartsWith(Product), t, t.Substring(0, 11))))
+    End Sub
 End Class

@@ -1,6 +1,7 @@
 ' Stand-in for the FastReport engine: a report is read from its .frx file (XML) as pages, bands and text objects; it
 ' takes the data and parameters the code registers, and Prepare lays the report out plainly: the texts of its
-' bands as lines, each data band's rows as a table. Show previews it, Design edits and saves its texts, Print and
+' bands as lines, each data band's rows as a table (under a group header band, a table for each group below the header's
+' texts). Show previews it, Design edits and saves its texts, Print and
 ' Export write files.
 Imports System.ComponentModel
 Imports System.Globalization
@@ -371,7 +372,8 @@ Namespace FastReport
             Return v
         End Function
 
-        ''' Lays the report out: each page's bands in order, texts as lines and data bands as tables of their rows.
+        ''' Lays the report out: each page's bands in order, texts as lines and data bands as tables of their rows; the bands
+        ''' within a group header band are laid out by it.
         Public Function Prepare() As Boolean
             Prepared.Clear()
             Dim pages = _objects.OfType(Of ReportPage)().Where(Function(p) p.Element.Name.LocalName = "ReportPage").ToList()
@@ -384,10 +386,14 @@ Namespace FastReport
             For Each page In pages
                 Dim headers As New List(Of TextObject)
                 For Each band In _objects.OfType(Of BandBase)().Where(Function(b) IsWithin(b, page) AndAlso b.Visible)
+                    If band.Element.Ancestors("GroupHeaderBand").Any() Then Continue For
                     Dim texts = _objects.OfType(Of TextObject)().Where(Function(t) t.Visible AndAlso NearestBand(t) Is band).ToList()
                     Dim kind = band.Element.Name.LocalName
                     If TypeOf band Is DataBand Then
                         PrepareData(DirectCast(band, DataBand), texts, headers)
+                        headers.Clear()
+                    ElseIf kind = "GroupHeaderBand" Then
+                        PrepareGroup(band, texts, headers)
                         headers.Clear()
                     ElseIf kind = "ColumnHeaderBand" OrElse kind = "DataHeaderBand" Then
                         FlushLines(headers, Nothing)
@@ -432,7 +438,24 @@ Namespace FastReport
             Next
         End Sub
 
-        Private Sub PrepareData(band As DataBand, texts As List(Of TextObject), headers As List(Of TextObject))
+        ''' A group header band: for each value of its Condition, in the order the rows come, the header's texts over the group's
+        ''' first row, then its data band's rows of that group.
+        Private Sub PrepareGroup(group As BandBase, texts As List(Of TextObject), headers As List(Of TextObject))
+            Dim band = _objects.OfType(Of DataBand)().FirstOrDefault(Function(b) IsWithin(b, group) AndAlso b.Visible)
+            Dim source = If(band Is Nothing, Nothing, GetDataSource(band.DataSourceName))
+            If source?.Table Is Nothing OrElse Not source.Enabled Then
+                FlushLines(headers, Nothing) : FlushLines(texts, Nothing)
+                Return
+            End If
+            Dim condition As New TextObject(New XElement("TextObject", New XAttribute("Text", group.Attr("Condition"))))
+            Dim lines = _objects.OfType(Of TextObject)().Where(Function(t) t.Visible AndAlso NearestBand(t) Is band).ToList()
+            For Each rows In source.Table.Rows.Cast(Of DataRow).Where(Function(r) r.RowState <> DataRowState.Deleted).GroupBy(Function(r) Evaluate(condition, r))
+                FlushLines(texts, rows.First())
+                PrepareData(band, lines, headers, rows)
+            Next
+        End Sub
+
+        Private Sub PrepareData(band As DataBand, texts As List(Of TextObject), headers As List(Of TextObject), Optional rows As IEnumerable(Of DataRow) = Nothing)
             Dim source = GetDataSource(band.DataSourceName)
             If source Is Nothing OrElse source.Table Is Nothing OrElse Not source.Enabled Then
                 FlushLines(headers, Nothing)
@@ -459,7 +482,7 @@ Namespace FastReport
             Next
             FlushLines(headers.Except(used).ToList(), Nothing)
             Dim number = 0
-            For Each r As DataRow In source.Table.Rows
+            For Each r As DataRow In If(rows, source.Table.Rows.Cast(Of DataRow)())
                 If r.RowState = DataRowState.Deleted Then Continue For
                 number += 1
                 table.Rows.Add(cols.Select(Function(t) CObj(Evaluate(t, r, number))).ToArray())
