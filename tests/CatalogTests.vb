@@ -192,6 +192,25 @@ Public Class CatalogTests
         Assert.Empty(Lines("SELECT ZoneID FROM CL_tblZoneList WHERE ZoneID = ''"))
     End Sub
 
+    <Fact>
+    Public Sub ItemLot_EditsTheLotItJustSaved()
+        Parents()
+        Exec("DELETE FROM CL_tblItemLot WHERE LotNo = 'T9L2'")
+        Using Session.Answer(DialogResult.Yes)
+            Dim screen = Session.Open("CLIL")
+            Session.Press(screen, "btnAdd")
+            For Each pair In "cmbItemID=T9I0;cmbObjMfdID=T9O0;cldMfdDate=2026-01-01;cldExpDate=2027-01-01;txtLotNo=T9L2".Split(";"c)
+                Session.Enter(screen, pair.Split("="c)(0), pair.Split("="c)(1))
+            Next
+            Session.Press(screen, "btnSave")
+            Session.Press(screen, "btnEdit")
+            Session.Enter(screen, "nudLenght", 90D)
+            Session.Press(screen, "btnSave")
+            Assert.Equal(1, CInt(CType(screen, JS_Form).iStatus))
+        End Using
+        Assert.Equal({"90"}, Lines("SELECT CAST(Lenght AS SIGNED) FROM CL_tblItemLot WHERE LotNo = 'T9L2'"))
+    End Sub
+
     ''' <summary>FL names its card by the card's key (CardID) while the code is AssetID: the code changes all the same.</summary>
     <Fact>
     Public Sub ReID_ChangesTheCodeOfTheAssetCardThatTheScreenNames()

@@ -179,7 +179,8 @@ Public Class CL_clsItemLot
         Dim H As DataRow = ListPosition()
         Dim _TempData As New DataTable
         ' A new (or copied) lot, still without a key, gets its own here; the save inserts or updates by it.
-        If H.Item("LotID").Equals("") Then H.Item("LotID") = JS_NewID()
+        ' The bound boxes read it back, so the next save's BindWrite keeps it.
+        If H.Item("LotID").Equals("") Then H.Item("LotID") = JS_NewID() : BindRead()
         With JS_SVR
             .SqlCmdType = CommandType.StoredProcedure
             .SqlText = "CL_spItemLot_Save"
