@@ -448,6 +448,10 @@ Public Class PMTests
         ' Printed as the purchase contract, its line goes to the preview.
         Assert.Contains("Hàng nhập thử", Print(reopened, "PO2", "FRPMPO201"))
         Assert.Equal({Item & " 4"}, Rows("SELECT CONCAT(ItemID, ' ', ROUND(QtyUM)) FROM `z" & JS_OutputName & "_PM_tmpOrder`"))
+        ' The bank button keeps the vendor's account picked on the order.
+        Exec("REPLACE INTO CL_tblObjectBank (MRowID, ObjectID, BankNo) VALUES ('T9MB', '" & Vendor & "', '0011')")
+        OnDialog(Of Welvotro.CL.CL_frmObjectBank)(Sub(f) Session.Press(f, "btnOK"), Sub() Click(reopened, "btnBank"))
+        Assert.Equal({"T9MB"}, Rows("SELECT BankRowID FROM PM_tblOrder WHERE ObjectID = '" & Vendor & "'"))
     End Sub
     ' A request entered on its screen saves its line under the next number and reopens in the list.
     <Fact>

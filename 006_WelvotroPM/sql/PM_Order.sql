@@ -28,10 +28,14 @@ CREATE TABLE PM_tblOrder (
     iApp        TINYINT UNSIGNED NOT NULL DEFAULT 3,
     iClosed     TINYINT UNSIGNED NOT NULL DEFAULT 0,
     iColor      TINYINT UNSIGNED NOT NULL DEFAULT 0,
+    BankRowID   VARCHAR(50)      NOT NULL DEFAULT '',
     CreatorID   VARCHAR(20)      NOT NULL DEFAULT '',
     CreatedDate DATETIME         NOT NULL DEFAULT CURRENT_TIMESTAMP,
     KEY (OrderID)
 );
+
+-- The order's bank account (CL_tblObjectBank.MRowID), which the order screen's bank button sets through AP_spEntry_Upd.
+CREATE VIEW PM_tblOrderDev AS SELECT o.MRowID, o.BankRowID FROM PM_tblOrder o;
 
 CREATE TABLE PM_tblOrderItem (
     RowID         VARCHAR(20)   NOT NULL PRIMARY KEY,
