@@ -1159,10 +1159,10 @@ Public Class MMTests
     End Sub
 
     ' MF puts the 5 received into the order line's store T38K1, which held 10 worth 1,000 (IM12: 15), and takes out none of the
-    ' materials, which ME issued to the order; the costing run, pricing internal receipts, prices the 5 at that average (500), and
-    ' the receipt's delete takes its stock line away.
+    ' materials, which ME issued to the order; the costing run, pricing internal receipts, prices the 5 at that average (500), which
+    ' GRP posts from 154 to 155, and the receipt's delete takes its stock line away.
     <Fact>
-    Public Sub Receipt_PutsTheProductInItsStoreAndTheCostingRunPricesIt()
+    Public Sub Receipt_PutsTheProductInItsStoreAndTheCostingRunPricesItsPosting()
         ReceiptOrder()
         Exec("REPLACE INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, TransID, BranchID) VALUES ('T38E33', 'T38E-33', CURDATE() - INTERVAL 1 DAY, 'II', '" & JS_BranchID & "')")
         Exec("REPLACE INTO IM_tblEntryItem (RowID, MRowID, ItemID, StoreID, IvmAcctID, QtyUM1, CostAmt, IsInput) VALUES ('T38I33', 'T38E33', '" & Product & "', 'T38K1', '155T38', 10, 1000, 1)")
@@ -1178,6 +1178,8 @@ Public Class MMTests
             Session.Press(screen, "btnGrid")
             Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
             Assert.Equal({"T38K1 15 1500"}, Enumerable.Range(0, grid.RowCount).Where(Function(i) CStr(grid.GetRowCellValue(i, "StoreID")) = "T38K1").Select(Function(i) String.Join(" ", grid.GetRowCellValue(i, "StoreID"), CDec(grid.GetRowCellValue(i, "DQtyUM1")).ToString("0.##"), CDec(grid.GetRowCellValue(i, "DCostAmt")).ToString("0.##"))))
+            OnDialog(Of GA.GA_frmRePost)(Sub() Welvotro.AP.AP_Menu.MenuMdi(New JS_MenuAllow With {.MenuID = "GRP"}), Sub(f) Session.Press(f, "btnPrint"))
+            Assert.Equal({"155T38 500", "154T38 -500"}, Rows("SELECT CONCAT(d.AccountID, ' ', CAST(d.Debit - d.Credit AS SIGNED)) FROM GA_tblEntryDetail d WHERE d.MRowID = '" & id & "' ORDER BY d.iRow"))
             Exec("CALL MM_spProduct_Del('" & id & "')")
             Assert.Empty(Rows("SELECT ItemID FROM IM_tblEntryItem WHERE MRowID = '" & id & "'"))
         Finally

@@ -183,7 +183,7 @@ BEGIN
 END //
 
 -- Posts the entries to the ledger: one voucher (MRowID), or all of TransID/BranchID ('' or '%' all) between Date1 and Date2. A module
--- voucher (SI, ST, SV, PI, PT, PV, II, IE, IA, OF, OT, OV, with its part's row) gets its journal lines worked out again from its own
+-- voucher (SI, ST, SV, PI, PT, PV, II, IE, IA, MF, OF, OT, OV, with its part's row) gets its journal lines worked out again from its own
 -- header and lines (GA_EntryPost.sql) in place of those posted before, its debt lines on its debt document (the one it names, or its
 -- own: DebtID its MRowID, numbered as the voucher, in DM_tblDebtList); vouchers entered as journal lines keep theirs. A voucher whose
 -- debits and credits differ stays unposted.
@@ -198,7 +198,7 @@ BEGIN
                 WHEN e.TransID = 'PV' THEN EXISTS (SELECT 1 FROM PM_tblInvoice p WHERE p.MRowID = e.MRowID)
                 WHEN e.TransID IN ('II', 'IE') THEN EXISTS (SELECT 1 FROM IM_tblEntry m WHERE m.MRowID = e.MRowID)
                 WHEN e.TransID = 'IA' THEN EXISTS (SELECT 1 FROM IM_tblAlter a WHERE a.MRowID = e.MRowID)
-                WHEN e.TransID IN ('OF', 'OT') THEN EXISTS (SELECT 1 FROM MM_tblProduct f WHERE f.MRowID = e.MRowID)
+                WHEN e.TransID IN ('MF', 'OF', 'OT') THEN EXISTS (SELECT 1 FROM MM_tblProduct f WHERE f.MRowID = e.MRowID)
                 WHEN e.TransID = 'OV' THEN EXISTS (SELECT 1 FROM OM_tblInvoice o WHERE o.MRowID = e.MRowID)
                 ELSE FALSE END AS IsMod
       FROM GA_tblEntry e

@@ -113,9 +113,10 @@ BEGIN
      WHERE t.IsMod AND t.TransID IN ('II', 'IE', 'IA');
 END //
 
--- Outsourced products received OF and returned OT: the products from the work in progress (OffAcctID) to their stock account at
--- their stock line's cost (which the costing run prices), the materials used from stock to their OffAcctID, at cost; the
--- outsourcer's fee to ExpAcctID and its VAT against the debt, unless the fee is not booked (IsNoneCost). Invoices OV.
+-- Outsourced products received OF and returned OT, and production's MF: the products from the work in progress (OffAcctID) to
+-- their stock account at their stock line's cost (which the costing run prices), the materials used from stock to their OffAcctID,
+-- at cost (an MF's only those on no order, which leave their store); the outsourcer's fee to ExpAcctID and its VAT against the debt,
+-- unless the fee is not booked (IsNoneCost). Invoices OV.
 CREATE PROCEDURE GA_spEntryPost_OM()
 BEGIN
     DECLARE vNone VARCHAR(50) DEFAULT IFNULL((SELECT MAX(t.NoneVatAcctID) FROM OM_tblSetup t), '');
@@ -131,15 +132,17 @@ BEGIN
            k.Tag = '1', IF(k.Tag = '1', 0, -1), e.ObjectID, e.MRowID, IF(f.ProjID <> '', f.ProjID, e.ProjID),
            IF(k.Tag = '1' AND f.JobID <> '', f.JobID, p.JobID), IF(k.Tag = '1' AND f.CostID <> '', f.CostID, p.CostID), IF(k.Tag = '3', 1, 0),
            f.VatID, t.g * f.AmtBefVat, NOT p.IsNoneVat
-      FROM (SELECT x.MRowID, IF(x.TransID = 'OT', -1, 1) AS g FROM GA_ttVch x WHERE x.IsMod AND x.TransID IN ('OF', 'OT')) t
+      FROM (SELECT x.MRowID, IF(x.TransID = 'OT', -1, 1) AS g FROM GA_ttVch x WHERE x.IsMod AND x.TransID IN ('OF', 'OT', 'MF')) t
       JOIN GA_tblEntry e ON e.MRowID = t.MRowID JOIN MM_tblProduct p ON p.MRowID = t.MRowID
       JOIN MM_tblProductF f ON f.MRowID = t.MRowID
-      JOIN (SELECT '1' AS Tag UNION ALL SELECT '2' UNION ALL SELECT '3') k
+      JOIN (SELECT '1' AS Tag UNION ALL SELECT '2' UNION ALL SELECT '3') k ON k.Tag = '1' OR e.TransID <> 'MF'
     UNION ALL
-    SELECT e.MRowID, '4', CONCAT(m.OffAcctID, '|', m.IvmAcctID), m.OffAcctID, m.IvmAcctID, t.g * m.CostAmt, 0, TRUE, 0, '', '',
+    SELECT e.MRowID, '4', CONCAT(m.OffAcctID, '|', m.IvmAcctID), m.OffAcctID, m.IvmAcctID,
+           t.g * IFNULL((SELECT SUM(i.CostAmt) FROM IM_tblEntryItem i WHERE i.RowID = m.RowID AND i.MRowID = m.MRowID), m.CostAmt), 0, TRUE, 0, '', '',
            IF(m.ProjID <> '', m.ProjID, e.ProjID), m.JobID, m.CostID, 0, '', 0, FALSE
-      FROM (SELECT x.MRowID, IF(x.TransID = 'OT', -1, 1) AS g FROM GA_ttVch x WHERE x.IsMod AND x.TransID IN ('OF', 'OT')) t
-      JOIN GA_tblEntry e ON e.MRowID = t.MRowID JOIN MM_tblProductM m ON m.MRowID = t.MRowID;
+      FROM (SELECT x.MRowID, IF(x.TransID = 'OT', -1, 1) AS g FROM GA_ttVch x WHERE x.IsMod AND x.TransID IN ('OF', 'OT', 'MF')) t
+      JOIN GA_tblEntry e ON e.MRowID = t.MRowID JOIN MM_tblProductM m ON m.MRowID = t.MRowID
+     WHERE e.TransID <> 'MF' OR m.MOMRowID = '';
     -- OV: each line invoices a receipt's (or return's) product line; what its fee differs from what the receipt booked goes to the
     -- receipt's fee account, the receipt's VAT from the account it put it on to the invoice's VAT account, the rest against the debt.
     INSERT INTO GA_ttPair (MRowID, Tag, KeyAcct, DrAcct, CrAcct, Amt, Orgl, IsBase, DebtSide, DebtObjID, DebtID, ProjID, JobID, CostID,
