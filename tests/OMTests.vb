@@ -585,13 +585,12 @@ Public Class OMTests
         Assert.DoesNotContain(lines, Function(l) l.Split(" "c).Contains("T8K5"))
     End Sub
 
-    ' OF's labels (F10, F11): a label weighed on the vendor's order line comes in with the line's unit, its quantity in that unit
-    ' and its price (7 at 90), and the receipt saves with only its VAT code, accounts and materials chosen.
-    <Fact>
-    Public Sub Product_ALabelsLineTakesItsOrderLinesUnitAndPrice()
-        Dim screen = ProductDoc("OF", 1, "T8OF-7", Nothing, False)
-        Exec("REPLACE INTO SS_tblIdentityList (IdentityID, TransID, RdRowID, ItemID, QtyUM1) VALUES ('T8OL1', 'OF', 'T8OO1F', '" & Item & "', 7)")
-        Exec("REPLACE INTO SS_tmpIdentity (SessionID, IdentityID, TransID, RdRowID, StoreID, QtyUM1) VALUES ('T8OSS', 'T8OL1', 'OF', 'T8OO1F', 'T8OK', 7)")
+    ' OF's receipt id (more: a change to the rows first) taking (F10, F11) a label of qty (QtyUM1, QtyUM2) weighed on the vendor's
+    ' order line, saved with only its VAT code, accounts and materials chosen.
+    Private Shared Sub LabelSaved(id As String, more As String, qty As String)
+        Dim screen = ProductDoc("OF", 1, id, more, False)
+        Exec("REPLACE INTO SS_tblIdentityList (IdentityID, TransID, RdRowID, ItemID, QtyUM1, QtyUM2) VALUES ('T8OL1', 'OF', 'T8OO1F', '" & Item & "', " & qty & ")")
+        Exec("REPLACE INTO SS_tmpIdentity (SessionID, IdentityID, TransID, RdRowID, StoreID, QtyUM1, QtyUM2) VALUES ('T8OSS', 'T8OL1', 'OF', 'T8OO1F', 'T8OK', " & qty & ")")
         Dim receipt = screen.GetType().GetProperty("List", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(screen)
         receipt.SessionID = "T8OSS"
         Invoke(screen, "SB_Load")
@@ -601,9 +600,25 @@ Public Class OMTests
         Next
         Materials(screen)
         Save(screen)
-        Assert.Equal({"CAI 7 90 630"}, Rows("SELECT CONCAT(f.UMID, ' ', ROUND(f.QtyUM), ' ', ROUND(f.CostOM), ' ', ROUND(f.AmtBefVat)) FROM GA_tblEntry e JOIN MM_tblProductF f ON f.MRowID = e.MRowID WHERE e.DocumentID = 'T8OF-7'"))
         Exec("DELETE FROM SS_tmpIdentity WHERE SessionID = 'T8OSS'")
         Exec("DELETE FROM SS_tblIdentityList WHERE IdentityID = 'T8OL1'")
+    End Sub
+
+    ' OF's labels: a label weighed on the vendor's order line comes in with the line's unit, its quantity in that unit and its price
+    ' (7 at 90), and the receipt saves.
+    <Fact>
+    Public Sub Product_ALabelsLineTakesItsOrderLinesUnitAndPrice()
+        LabelSaved("T8OF-7", Nothing, "7, 0")
+        Assert.Equal({"CAI 7 90 630"}, Rows("SELECT CONCAT(f.UMID, ' ', ROUND(f.QtyUM), ' ', ROUND(f.CostOM), ' ', ROUND(f.AmtBefVat)) FROM GA_tblEntry e JOIN MM_tblProductF f ON f.MRowID = e.MRowID WHERE e.DocumentID = 'T8OF-7'"))
+    End Sub
+
+    ' OF: a label of 22.55 kg on an order line in pieces, the item's second unit (2.5 a kg, 2 decimals), comes in with its own 56.38
+    ' pieces (not 22.55 × 200 / 80 = 56.375, which OF's check refuses) and saves as it was taken.
+    <Fact>
+    Public Sub Product_ALabelInTheItemsSecondUnitSavesAsItWasTaken()
+        LabelSaved("T8OF-8", "UPDATE CL_tblItemList c, MM_tblOrderF f SET c.UMID1 = 'KG', c.UMID2 = 'CAI', c.Factor1 = 2.5, c.iDecUM2 = 2, f.QtyUM = 200, f.QtyUM1 = 80 WHERE c.ItemID = '" & Item & "' AND f.RowID = 'T8OO1F'", "22.55, 56.38")
+        Exec("UPDATE CL_tblItemList SET UMID1 = 'CAI', UMID2 = '', Factor1 = 1, iDecUM2 = 0 WHERE ItemID = '" & Item & "'")
+        Assert.Equal({"22.55 56.38 CAI 56.38"}, Rows("SELECT CONCAT(ROUND(f.QtyUM1, 2), ' ', ROUND(f.QtyUM2, 2), ' ', f.UMID, ' ', ROUND(f.QtyUM, 2)) FROM GA_tblEntry e JOIN MM_tblProductF f ON f.MRowID = e.MRowID WHERE e.DocumentID = 'T8OF-8'"))
     End Sub
 
     ' OF's order picker on an order of two lines (100 at 90, 40 of it received; 30 in another colour at 20): each line pulled comes

@@ -38,7 +38,8 @@ END //
 
 -- The scanned labels as the receipt's product lines (MM_spProductF_Load answers them with their order's number, MOID). A label weighed
 -- on an order's product line (SS_spIdentityList_Wget: RdRowID the MM_tblOrderF line) keeps that order, its plan and sales order, and
--- takes the line's unit, its quantity in that unit and its price.
+-- takes the line's unit, its quantity in that unit and its price: where that unit is one of the item's, the label's own quantity in it,
+-- as the screen's quantity check (QtyUM equal to QtyUM1/QtyUM2) wants.
 CREATE PROCEDURE MM_spProductF_GSS(IN SessionID VARCHAR(20), IN TransIV VARCHAR(10))
 BEGIN
     DELETE t FROM MM_tmpProductF t WHERE t.SessionID = SessionID;
@@ -48,7 +49,8 @@ BEGIN
            COALESCE(i.MPMRowID, f.MPMRowID, ''), COALESCE(i.MOMRowID, f.MRowID, ''), s.RdRowID, COALESCE(i.SODRowID, f.SODRowID, ''), l.ItemID,
            COALESCE(i.ColorID, f.FColorID, ''), COALESCE(i.SizeID, f.FSizeID, ''), s.AbcID, IFNULL(i.LotID, ''),
            s.QtyUM1, s.QtyUM2, s.QtyUM3, s.StoreID, s.LocalID, IF(s.IvmAcctID = '', IFNULL(c.IvmAcctID, ''), s.IvmAcctID), IFNULL(f.UMID, ''),
-           CAST(s.QtyUM1 * IF(IFNULL(f.QtyUM1, 0) = 0, 1, f.QtyUM / f.QtyUM1) AS DECIMAL(18,4)), IFNULL(f.CostOM, 0),
+           CASE f.UMID WHEN c.UMID1 THEN s.QtyUM1 WHEN c.UMID2 THEN s.QtyUM2 WHEN c.UMID3 THEN s.QtyUM3
+           ELSE CAST(s.QtyUM1 * IF(IFNULL(f.QtyUM1, 0) = 0, 1, f.QtyUM / f.QtyUM1) AS DECIMAL(18,4)) END, IFNULL(f.CostOM, 0),
            CONCAT(l.ItemID, '|', COALESCE(i.ColorID, f.FColorID, ''), '|', COALESCE(i.SizeID, f.FSizeID, '')),
            ROW_NUMBER() OVER (ORDER BY s.CreatedDate, s.IdentityID)
       FROM SS_tmpIdentity s
