@@ -1009,6 +1009,39 @@ Public Class IMTests
         Assert.Single(Rows("SELECT MRowID FROM GA_tblEntry WHERE TransID = 'IST' AND DocumentID = 'T9MKK'"))
     End Sub
 
+    ' IS numbered by hand (ADT's auto numbering off) refuses the number of another IS.
+    <Fact>
+    Public Sub Requisition_NumberedByHand_RefusesTheNumberOfAnotherRequisition()
+        Clear()
+        Exec("INSERT IGNORE INTO CL_tblItemIEMode (IEModeID, IEModeName1, iIEMode, TransID) VALUES ('T9MIS', 'Xuất theo yêu cầu thử', 2, 'IE')")
+        Exec("REPLACE INTO AD_tblTransSetup (TransID, IsAuto) VALUES ('IS', 0)")
+        Dim screen As Form = Nothing
+        Try
+            For Each memo In {"Yêu cầu số tay", "Yêu cầu trùng số"}
+                screen = Session.Open("IS")
+                Session.Press(screen, "btnAdd")
+                Session.Enter(screen, "txtDocumentID", "T9MYC")
+                Session.Enter(screen, "slkObjectID", "T9MO")
+                Session.Enter(screen, "slkAssignTo", JS_LoginID)
+                Session.Enter(screen, "slkTransIV", "IE")
+                Session.Enter(screen, "slkIEmodeID", "T9MIS")
+                Session.Enter(screen, "txtMemo1", memo)
+                Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
+                GetType(DevExpress.XtraGrid.Views.Base.BaseView).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lines, {EventArgs.Empty})
+                lines.SetRowCellValue(0, "ItemID", Item)
+                lines.SetRowCellValue(0, "StoreID", S1)
+                lines.SetRowCellValue(0, "QtyUM1", 4D)
+                Using Session.Answer(DialogResult.Cancel)
+                    Session.Press(screen, "btnSave")
+                End Using
+            Next
+        Finally
+            Exec("DELETE FROM AD_tblTransSetup WHERE TransID = 'IS'")
+        End Try
+        Assert.Equal("Số chứng từ bị trùng.", JS_ErrorPro.GetError(Session.Find(Of Control)(screen, "txtDocumentID")))
+        Assert.Single(Rows("SELECT MRowID FROM GA_tblEntry WHERE TransID = 'IS' AND DocumentID = 'T9MYC'"))
+    End Sub
+
     ' IS's equipment-order picker (source EO) brings in the part lines of the orders chosen, each with its order, and IS saves them.
     <Fact>
     Public Sub EquipmentOrderPicker_OfAnIssueRequisition_BringsInThePartsOfTheOrder()
@@ -1108,17 +1141,35 @@ Public Class IMTests
         Assert.Equal({"700"}, Rows(Value(S1)))
     End Sub
 
-    ' IM86 counts what the issues took out for use, not what a receipt with an offsetting account brought in.
+    ' IM86 counts what was issued for use: ME's 6 to an order and an issue of 3 typed to 621T9M, not a purchase with an offsetting
+    ' account, IMZA's clearing of what the store had left nor MOC's clearing of what the order held; the account typed keeps its lines.
     <Fact>
-    Public Sub UsageOfMaterials_LeavesAPurchaseReceiptOut()
+    Public Sub UsageOfMaterials_CountsTheIssuesForUseNotTheClearingsAndKeepsTheAccountTyped()
         Clear()
-        Stock("II", S1, 10D, 1000D, Today) : Stock("IE", S1, 4D, 400D, Today)
-        Exec("UPDATE IM_tblEntryItem SET OffAcctID = '" & Acct & "' WHERE ItemID = '" & Item & "'")
-        Dim screen = Session.Open("IM86")
+        Exec("REPLACE INTO MM_tblOrder (MRowID, OrderID, OrderDate, ObjectID, BranchID, TransID) VALUES ('T9MMO', 'T9MMO', CURDATE(), 'T9MO', '" & JS_BranchID & "', 'MO')")
+        Stock("II", S1, 10D, 1000D, Today) : Stock("IE", S1, 3D, 300D, Today)
+        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1) VALUES ('621T9M', 'Chi phí nguyên liệu thử')")
+        Exec("UPDATE IM_tblEntryItem SET OffAcctID = IF(IsInput, '" & Acct & "', '621T9M') WHERE ItemID = '" & Item & "'")
+        Exec("UPDATE IM_tblEntryItem SET MOMRowID = 'T9MMO' WHERE MRowID = '" & CStr(Move("ME", S1, "", 6D).ListPosition()("MRowID")) & "'")
+        IssueRun("IMZA")
+        Dim screen = Session.Open("MOC")
+        Session.Enter(screen, "cmbIEModeID", "T9MIE")
+        Session.Enter(screen, "txtMOID", "T9MMO")
+        Using Session.Answer(DialogResult.No)
+            Session.Press(screen, "btnAdd")
+        End Using
+        Session.Find(Of GridView)(screen, "dgvDetail").SetRowCellValue(0, "OffAcctID", "621T9M")
+        Using Session.Answer(DialogResult.OK)
+            Session.Press(screen, "btnSave")
+        End Using
+        screen = Session.Open("IM86")
         Session.Find(Of AP.AP_ucPrintListed)(screen, "AP_ItemListed1").Text = Item
-        Session.Press(screen, "btnGrid")
         Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
-        Assert.Equal({4}, Enumerable.Range(0, grid.RowCount).Select(Function(i) CInt(grid.GetRowCellValue(i, "QtyUM1"))))
+        For Each c In {New With {.Acct = "", .Qty = {3, 6}}, New With {.Acct = Acct, .Qty = {6}}}
+            Session.Find(Of AP.AP_ucPrintListed)(screen, "AP_OffAcctListed").Text = c.Acct
+            Session.Press(screen, "btnGrid")
+            Assert.Equal(c.Qty, Enumerable.Range(0, grid.RowCount).Select(Function(i) CInt(grid.GetRowCellValue(i, "QtyUM1"))))
+        Next
     End Sub
 
     ' IML's Print previews the sheet in focus: its store above its item's and its item group's limits.

@@ -171,7 +171,8 @@ DELIMITER ;
 DELIMITER //
 
 -- What went out to each machine (IM85, by MachineID) or project (IM86, by OffAcctID and ProjID) from Date1 to Date2: the lines of the
--- issues for use (IE), per item (IsQty: quantities only, the value left at 0).
+-- issues for use, per item (IsQty: quantities only, the value left at 0). As MM43/MM44: the IE vouchers a user typed (SysID '') and
+-- MM's issues to orders (ME, OE) less their returns (MI, OI); not the system's adjustments and clearings (IMZA/IMZB, IMZE, IMZ, MOC).
 CREATE PROCEDURE IM_spRpt_Use(IN Date1 DATE, IN Date2 DATE, IN BranchID VARCHAR(10), IN IsBranch BOOLEAN, IN iData TINYINT,
     IN MachineID VARCHAR(250), IN OffAcctID VARCHAR(250), IN ProjID VARCHAR(250), IN ItemGrpID VARCHAR(250), IN ItemID VARCHAR(250),
     IN IsQty BOOLEAN, IN OutputName VARCHAR(100), IN Name VARCHAR(50))
@@ -182,7 +183,8 @@ BEGIN
            MAX(IFNULL(c.UMID1, '')) AS UMID1, SUM(IF(i.IsInput, -1, 1) * i.QtyUM1) AS QtyUM1, SUM(IF(i.IsInput, -1, 1) * i.QtyUM2) AS QtyUM2,
            SUM(IF(i.IsInput, -1, 1) * i.QtyUM3) AS QtyUM3, IF(IFNULL(IsQty, 0), 0, SUM(IF(i.IsInput, -1, 1) * i.CostAmt)) AS CostAmt
       FROM IM_tblEntryItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID LEFT JOIN CL_tblItemList c ON c.ItemID = i.ItemID
-     WHERE e.DocumentDate BETWEEN Date1 AND Date2 AND e.iData IN (1, IFNULL(iData, e.iData)) AND e.TransID = 'IE'
+     WHERE e.DocumentDate BETWEEN Date1 AND Date2 AND e.iData IN (1, IFNULL(iData, e.iData))
+       AND e.TransID IN ('IE', 'ME', 'MI', 'OE', 'OI') AND e.SysID = ''
        AND (NOT IFNULL(IsBranch, 0) OR IFNULL(BranchID, '') = '' OR e.BranchID = BranchID)
        AND IF(MachineID IS NULL, i.ProjID <> '' OR i.OffAcctID <> '', i.MachineID <> '') AND IM_fnIn(i.MachineID, MachineID)
        AND IM_fnIn(i.OffAcctID, OffAcctID) AND IM_fnIn(i.ProjID, ProjID) AND IM_fnIn(IFNULL(c.ItemGrpID, ''), ItemGrpID) AND IM_fnIn(i.ItemID, ItemID)

@@ -5,6 +5,7 @@
 
 CREATE TABLE IM_tblRequire (
     MRowID      VARCHAR(20)  NOT NULL PRIMARY KEY,
+    DocumentID  VARCHAR(50)  NOT NULL DEFAULT '',
     AssignTo    VARCHAR(20)  NOT NULL DEFAULT '',
     TransRQ     VARCHAR(10)  NOT NULL DEFAULT '',
     TransIV     VARCHAR(10)  NOT NULL DEFAULT '',
@@ -116,9 +117,9 @@ BEGIN
        SET e.DocumentID = vDoc, e.DocumentDate = DocumentDate, e.Memo1 = IFNULL(Memo1, ''), e.Memo2 = IFNULL(Memo2, ''),
            e.ObjectID = IFNULL(ObjectID, ''), e.BranchID = IFNULL(BranchID, ''), e.TransID = IFNULL(TransID, ''), e.iApp = IFNULL(iApp, 3)
      WHERE e.MRowID = vID;
-    REPLACE INTO IM_tblRequire (MRowID, AssignTo, TransRQ, TransIV, IEModeID, DevTruckID, DevAddrID, DevShipNo, DevDate, DevDate1, DevDate2,
+    REPLACE INTO IM_tblRequire (MRowID, DocumentID, AssignTo, TransRQ, TransIV, IEModeID, DevTruckID, DevAddrID, DevShipNo, DevDate, DevDate1, DevDate2,
            ContDate, DeclDate, DevAddr, DevRequirer, DevShipper, DevReceiver, DevChecker, DevDriver, DevRemark)
-    VALUES (vID, IFNULL(AssignTo, ''), IFNULL(TransRQ, ''), IFNULL(TransIV, ''), IFNULL(IEmodeID, ''), IFNULL(DevTruckID, ''),
+    VALUES (vID, vDoc, IFNULL(AssignTo, ''), IFNULL(TransRQ, ''), IFNULL(TransIV, ''), IFNULL(IEmodeID, ''), IFNULL(DevTruckID, ''),
             IFNULL(DevAddrID, ''), IFNULL(DevShipNo, 0), DevDate, DevDate1, DevDate2, ContDate, DeclDate, IFNULL(DevAddr, ''),
             IFNULL(DevRequirer, ''), IFNULL(DevShipper, ''), IFNULL(DevReceiver, ''), IFNULL(DevChecker, ''), IFNULL(DevDriver, ''),
             IFNULL(DevRemark, ''));

@@ -46,9 +46,9 @@ Public Class IM_rpt86Project : Inherits JS_Form
             .Date2 = AP_PeriodDate1.Date2
             .BranchID = AP_Branch1.Text
             .ProjID = AP_ProjListed1.Text
-            ' These filters are not exposed on this screen and always match everything.
+            ' The store filter is not exposed on this screen and always matches everything.
             .StoreID = "%"
-            .AccountID = "%"
+            .AccountID = AP_OffAcctListed.Text
             .ItemGrpID = AP_ItemGrpListed1.Text
             .ItemID = AP_ItemListed1.Text
             .ColorID = "%"
@@ -61,7 +61,7 @@ Public Class IM_rpt86Project : Inherits JS_Form
             .CanPrt = MenuAllow.IsPrt
             .iFilter = 1
             .iData = AP_iData1.Value
-            .OptionText = AP_Branch1.TextSelected + AP_ProjListed1.TextSelected + AP_ItemGrpListed1.TextSelected + AP_ItemListed1.TextSelected
+            .OptionText = AP_Branch1.TextSelected + AP_OffAcctListed.TextSelected + AP_ProjListed1.TextSelected + AP_ItemGrpListed1.TextSelected + AP_ItemListed1.TextSelected
         End With
 
         DataDetail = New DataTable
