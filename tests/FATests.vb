@@ -441,7 +441,7 @@ Public Class FATests
     Private Shared Sub SaleRows()
         Query("INSERT IGNORE INTO CL_tblForgList (ForgID, ForgName, FixedRate) VALUES ('VND', N'Đồng', 1)")
         Query("INSERT IGNORE INTO CL_tblPaymentList (PaymentID, PaymentName1) VALUES ('TFAPAY', N'Tiền mặt thử')")
-        Query("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('131', N'Phải thu', 2), ('33311', N'Thuế ra', 4), ('811', N'Chi phí khác', 7), ('7111', N'Thu thanh lý', 6), " &
+        Query("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('131', N'Phải thu', 3), ('33311', N'Thuế ra', 4), ('811', N'Chi phí khác', 7), ('7111', N'Thu thanh lý', 6), " &
               "('331', N'Phải trả', 3), ('33331', N'Thuế nhập khẩu', 4), ('333121', N'Thuế GTGT nhập', 4), ('33321', N'Thuế TTĐB', 4)")
         Query("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, IsCustomer, IsEmployee, PaymentID, OrglID, DebtRecAcctID) VALUES ('TFAKH', N'Khách thử', 1, 0, 'TFAPAY', 'VND', '131'), ('TFANV', N'Nhân viên thử', 0, 1, '', 'VND', '')")
         Query("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, IsVendor, PaymentID, OrglID, DebtPayAcctID) VALUES ('TFANCC', N'Nhà cung cấp thử', 1, 'TFAPAY', 'VND', '331')")
@@ -449,7 +449,8 @@ Public Class FATests
     End Sub
 
     ' FS: a customer entered fills the debtor, its currency and rate, payment term and debt account; a line of the card sold at
-    ' 1,000,000 with 10% VAT saves, and the screen reloads the voucher with its customer, rate and line.
+    ' 1,000,000 with 10% VAT saves, and the screen reloads the voucher with its customer, rate and line. Its receivable is on the
+    ' voucher's own debt document: DM16 (receivables by document) lists it and a CR's debt picker offers it for the customer.
     <Fact>
     Public Sub Liquidation_SellsAnAssetToACustomer_SavesAndReloads()
         SaleRows()
@@ -472,7 +473,8 @@ Public Class FATests
             Session.Press(screen, "btnSave")
         End Using
         ' Its journal: the depreciation and what is left against the cost, the customer against the sale and its VAT.
-        Assert.Equal({"2141 1000000 0", "811 2000000 0", "2113 0 3000000", "131 1100000 0", "7111 0 1000000", "33311 0 100000"}, Ledger(Session.Find(Of Control)(screen, "txtMRowID").Text))
+        Dim id = Session.Find(Of Control)(screen, "txtMRowID").Text
+        Assert.Equal({"2141 1000000 0", "811 2000000 0", "2113 0 3000000", "131 1100000 0", "7111 0 1000000", "33311 0 100000"}, Ledger(id))
         Dim saved = Query("SELECT CONCAT(LEFT(e.DocumentID, 2), ' ', e.ObjectID, ' ', f.DebtObjID, ' ', f.DebtAcctID, ' ', e.OrglID, ' ', ROUND(e.OrglRate)) FROM GA_tblEntry e JOIN FA_tblEntry f ON f.MRowID = e.MRowID WHERE e.MRowID = '" & Session.Find(Of Control)(screen, "txtMRowID").Text & "'")
         Assert.Equal("FS TFAKH TFAKH 131 VND 1: TFS-01 1000000 1100000", saved.Rows(0)(0) & ":" & String.Concat(Enumerable.Range(0, grid.RowCount).
             Select(Function(i) " " & grid.GetRowCellValue(i, "AssetID") & " " & CDec(grid.GetRowCellValue(i, "BaseAmt")).ToString("0") & " " & CDec(grid.GetRowCellValue(i, "BaseAmtAftVat")).ToString("0"))))
@@ -480,6 +482,19 @@ Public Class FATests
         ' FA54 lists the sale with the cost and depreciation it takes off, and what was left of the asset.
         Dim sold = Query("CALL FA_rptLiquidation('', '2000-01-01', '2099-12-31', '', 'TFS-01', 0, 0, 1, '')")
         Assert.Equal("3000000 1000000 2000000 1000000", String.Join(" ", {"FaAmt", "DepAmt", "GrossAmt", "BaseAmtBefVat"}.Select(Function(c) CDec(sold.Rows(0)(c)).ToString("0"))))
+        Dim number = CStr(Query("SELECT DocumentID FROM GA_tblEntry WHERE MRowID = '" & id & "'").Rows(0)(0))
+        Dim report = Session.Open("DM16")
+        Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(report, "AP_PeriodDate1").Date1 = #1/1/2000#
+        Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(report, "AP_PeriodDate1").Date2 = #12/31/2099#
+        Session.Find(Of Welvotro.AP.AP_ucPrintListed)(report, "AP_AcctListed1").Text = "131"
+        Session.Press(report, "btnGrid")
+        Dim debts = Session.Find(Of GridView)(report, "dgbGrid")
+        Assert.Contains(number & " TFAKH 1100000.0000", Enumerable.Range(0, debts.RowCount).Select(Function(i) String.Join(" ", {"RefID", "ObjectID", "BaseDebC"}.Select(Function(c) debts.GetRowCellValue(i, c).ToString()))))
+        report.Close()
+        Dim picker As New Welvotro.AP.AP_clsDebtBal With {.TransID = "CR", .BranchID = "CN01", .iData = 1, .DebtObjID = "TFAKH", .DebtAcctID = "%"}
+        picker.DataCalc2()
+        picker.DataLoad()
+        Assert.Single(picker.ListData.Select("DebtID = '" & id & "'"))
     End Sub
 
     ' FT or FN with a vendor entered (which fills the debtor, its currency, rate, payment term and payable account) and a line of the

@@ -144,8 +144,8 @@ END //
 
 -- The voucher's journal lines (GA_tblEntryDetail, SessionID ''), which GA's reports and the voucher print (GJ1) read, written from
 -- FA's lines and the accounts they carry in place of the ones before; each asset line is one offset, debit positive:
--- FN the asset's cost (FaAcctID) and its VAT against the vendor (DebtAcctID, on FN's own debt document as GA_spEntryPost_Debt makes a
--- posted voucher's), the import and excise taxes (TaxImpAcctID, EcsAcctID)
+-- FN the asset's cost (FaAcctID) and its VAT against the vendor (DebtAcctID, on the voucher's own debt document as GA_spEntryPost_Debt
+-- makes a posted voucher's, and so FT's and FS's), the import and excise taxes (TaxImpAcctID, EcsAcctID)
 -- and, for an import, the VAT against VatImpAcctID; FT the same the other way round; FS the depreciation (DepAcctID) and what is
 -- left (OffAcctID) against the cost, the customer against the sale (SaleAcctID) and its VAT; the depreciation run (FP, SysID Dep)
 -- OffFaAcctID against OffDepAcctID; an adjustment or opening balance (FA, FB) the cost against OffFaAcctID and OffDepAcctID against
@@ -190,7 +190,7 @@ BEGIN
           FROM GA_tblEntry e JOIN FA_tblPreCostAllo l ON l.MRowID = e.MRowID JOIN FA_tblPreCostList p ON p.RowID = l.PreRowID
           JOIN (SELECT 1 AS k UNION ALL SELECT 2) k WHERE e.MRowID = MRowID)
     SELECT FA_fnNewID(), e.MRowID, '', j.AccountID, GREATEST(j.Amt, 0), GREATEST(-j.Amt, 0), ABS(j.OrglAmt), j.DebtObjID,
-           IF(e.TransID = 'FN' AND j.DebtObjID <> '', e.MRowID, ''), e.OrglID, e.OrglRate,
+           IF(j.DebtObjID <> '', e.MRowID, ''), e.OrglID, e.OrglRate,
            j.ProjID, j.JobID, j.CostID, j.Remark1, CAST(j.o AS CHAR), j.VatID, j.VatAcctID, j.BefVat, j.Vat, ROW_NUMBER() OVER (ORDER BY j.o, j.k)
       FROM j JOIN GA_tblEntry e ON e.MRowID = MRowID
      WHERE j.Amt <> 0 OR j.BefVat <> 0;
