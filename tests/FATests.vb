@@ -448,13 +448,11 @@ Public Class FATests
         Query("INSERT IGNORE INTO CL_tblVatList (VatID, VatName1, VatPer, IsOutput) VALUES ('TFA10', N'VAT 10% thử', 10, 1), ('TFA10I', N'VAT vào 10% thử', 10, 0)")
     End Sub
 
-    ' FS: a customer entered fills the debtor, its currency and rate, payment term and debt account; a line of the card sold at
-    ' 1,000,000 with 10% VAT saves, and the screen reloads the voucher with its customer, rate and line. Its receivable is on the
-    ' voucher's own debt document: DM16 (receivables by document) lists it and a CR's debt picker offers it for the customer.
-    <Fact>
-    Public Sub Liquidation_SellsAnAssetToACustomer_SavesAndReloads()
+    ' FS with a sale entered: the customer (which fills the debtor, its currency, rate, payment term and debt account), a line of
+    ' the card sold at 1,000,000 with 10% VAT, its cost 3,000,000 and depreciation 1,000,000, saved.
+    Private Shared Function SaleSaved(card As String, assetID As String) As Form
         SaleRows()
-        PlacedCard("TFS1", "TFS-01")
+        PlacedCard(card, assetID)
         Dim screen = Session.Open("FS")
         Session.Press(screen, "btnAdd")
         Session.Enter(screen, "cmbBranchID", "CN01")
@@ -465,13 +463,23 @@ Public Class FATests
         Session.Enter(screen, "txtMemo1", "Bán thử")
         Dim grid = Session.Find(Of GridView)(screen, "dgvDetail")
         grid.GetType().GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(grid, {EventArgs.Empty})
-        grid.SetRowCellValue(0, "AssetID", "TFS-01")
+        grid.SetRowCellValue(0, "AssetID", assetID)
         grid.SetRowCellValue(0, "InvQty", 1) : grid.SetRowCellValue(0, "SellUnit", 1000000) : grid.SetRowCellValue(0, "VatID", "TFA10")
         grid.SetRowCellValue(0, "OffAcctID", "811") : grid.SetRowCellValue(0, "SaleAcctID", "7111")
         grid.SetRowCellValue(0, "FaAmt", 3000000) : grid.SetRowCellValue(0, "DepAmt", 1000000)
         Using Session.Answer(DialogResult.OK)
             Session.Press(screen, "btnSave")
         End Using
+        Return screen
+    End Function
+
+    ' FS: a customer entered fills the debtor, its currency and rate, payment term and debt account; a line of the card sold at
+    ' 1,000,000 with 10% VAT saves, and the screen reloads the voucher with its customer, rate and line. Its receivable is on the
+    ' voucher's own debt document: DM16 (receivables by document) lists it and a CR's debt picker offers it for the customer.
+    <Fact>
+    Public Sub Liquidation_SellsAnAssetToACustomer_SavesAndReloads()
+        Dim screen = SaleSaved("TFS1", "TFS-01")
+        Dim grid = Session.Find(Of GridView)(screen, "dgvDetail")
         ' Its journal: the depreciation and what is left against the cost, the customer against the sale and its VAT.
         Dim id = Session.Find(Of Control)(screen, "txtMRowID").Text
         Assert.Equal({"2141 1000000 0", "811 2000000 0", "2113 0 3000000", "131 1100000 0", "7111 0 1000000", "33311 0 100000"}, Ledger(id))
@@ -495,6 +503,17 @@ Public Class FATests
         picker.DataCalc2()
         picker.DataLoad()
         Assert.Single(picker.ListData.Select("DebtID = '" & id & "'"))
+    End Sub
+
+    ' FS (and FN) with a voucher saved opens on it, and Add starts a second one that saves beside it.
+    <Fact>
+    Public Sub Liquidation_AddsASecondSaleOnTheOneSaved()
+        SaleSaved("TFS2", "TFS-02").Close()
+        SaleSaved("TFS3", "TFS-03").Close()
+        WithVendor("FN", "TFN-02").Close()
+        WithVendor("FN", "TFN-03").Close()
+        Assert.Equal("FN TTFN02 FN TTFN03 FS TFS2 FS TFS3", String.Join(" ", Query("SELECT CONCAT(e.TransID, ' ', d.CardID) FROM FA_tblEntryDetail d JOIN GA_tblEntry e ON e.MRowID = d.MRowID " &
+            "WHERE d.CardID IN ('TFS2', 'TFS3', 'TTFN02', 'TTFN03') ORDER BY 1").Rows.Cast(Of DataRow).Select(Function(r) r(0))))
     End Sub
 
     ' FT or FN with a vendor entered (which fills the debtor, its currency, rate, payment term and payable account) and a line of the

@@ -122,7 +122,7 @@ Partial Class FA_frmLiquidation
         cldDocumentDate.DataBindings.Add(New Binding("DateTime", List.ListBind, "DocumentDate", True))
         cmbBranchID.DataBindings.Add(New Binding("Text", List.ListBind, "BranchID", True))
         cmbObjectID.DataBindings.Add(New Binding("Text", List.ListBind, "ObjectID", True))
-        cmbOrglID.DataBindings.Add(New Binding("Text", List.ListBind, "OrglID", True))
+        cmbOrglID.DataBindings.Add("Text", List.ListBind, "OrglID", True)
         nudOrglRate.DataBindings.Add(New Binding("Value", List.ListBind, "OrglRate", True))
 
         txtMemo1.DataBindings.Add(New Binding("Text", List.ListBind, "Memo1", True))

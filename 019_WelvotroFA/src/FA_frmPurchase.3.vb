@@ -141,7 +141,7 @@ Partial Public Class FA_frmPurchase
         cldDocumentDate.DataBindings.Add(New Binding("DateTime", List.ListBind, "DocumentDate", True))
         cmbBranchID.DataBindings.Add(New Binding("Text", List.ListBind, "BranchID", True))
         cmbObjectID.DataBindings.Add(New Binding("Text", List.ListBind, "ObjectID", True))
-        cmbOrglID.DataBindings.Add(New Binding("Text", List.ListBind, "OrglID", True))
+        cmbOrglID.DataBindings.Add("Text", List.ListBind, "OrglID", True)
         nudOrglRate.DataBindings.Add(New Binding("Value", List.ListBind, "OrglRate", True))
         txtMemo1.DataBindings.Add(New Binding("Text", List.ListBind, "Memo1", True))
         txtMemo2.DataBindings.Add(New Binding("Text", List.ListBind, "Memo2", True))
@@ -150,7 +150,7 @@ Partial Public Class FA_frmPurchase
         cmbiClosed.DataBindings.Add(New Binding("Text", List.ListBind, "iClosed", True))
 
         cldDebtDate.DataBindings.Add(New Binding("DateTime", List.ListBind, "DebtDate", True))
-        cmbDebtObjID.DataBindings.Add(New Binding("Text", List.ListBind, "DebtObjID", True))
+        cmbDebtObjID.DataBindings.Add("Text", List.ListBind, "DebtObjID", True)
         cmbStaffID.DataBindings.Add(New Binding("Text", List.ListBind, "StaffID", True))
         cmbPaymentID.DataBindings.Add(New Binding("Text", List.ListBind, "PaymentID", True))
         cmbDebtAcctID.DataBindings.Add(New Binding("Text", List.ListBind, "DebtAcctID", True))
