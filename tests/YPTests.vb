@@ -207,14 +207,18 @@ Public Class YPTests
     End Sub
 
     ' YPWW, YPW9, YPW32, YPW31: the weaving line keeps its workers on the machine line and its quantity from the report and the
-    ' scale (a roll weighed on the line, SS_frmScaleWeave, the weight typed while the scale is paused); the wage run pays the line's
-    ' two workers equally, the period's report shows the report's and weighed quantity, and the day's report lists the line's weavers.
+    ' scale (a roll weighed on the line, SS_frmScaleWeave, the weight typed while the scale is paused); the line takes the scheduled
+    ' order line's item and its units (kg), which a save keeps; the wage run pays the line's two workers equally, the period's report
+    ' shows the report's and weighed quantity, and the day's report lists the line's weavers.
     <Fact>
     Public Sub WeavingLine_PaysTheLinesWorkersAndReportsTheWeighedQuantity()
-        Plant()
+        Orders()
         Exec("INSERT INTO HR_tblEmpList (EmpRowID, EmpID, EmpName) VALUES ('YPER2', 'YPE2', 'Công nhân thử 2') ON DUPLICATE KEY UPDATE EmpID = 'YPE2'")
         Exec("INSERT IGNORE INTO HR_tblEmpJob (RowID, EmpRowID, DepartID, Date1) VALUES ('YPTJ1', 'YPER1', 'YPD1', '2020-01-01'), ('YPTJ2', 'YPER2', 'YPD1', '2020-01-01')")
-        Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1, UMID1, UMID2, UMID3) VALUES ('YPROLL', 'Cuộn dệt thử', 'KG', 'KG', 'KG')")
+        Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1, UMID1, UMID2, UMID3) VALUES ('YPROLL', 'Cuộn dệt thử', 'KG', 'KG', 'YKG')")
+        Exec("INSERT IGNORE INTO MM_tblOrder (MRowID, OrderID, OrderDate, TransID) VALUES ('YPTMOW', 'YPMOW', CURDATE(), 'MO')")
+        Exec("INSERT IGNORE INTO MM_tblOrderF (RowID, MRowID, FItemID, QtyUM1) VALUES ('YPTMOFW', 'YPTMOW', 'YPROLL', 3000)")
+        Schedule("YPW", "YPTMOFW")
         JS_dtEmp2 = Nothing
         Exec("DELETE w FROM YP_tblDailyList d JOIN YP_tblDailyWork w ON w.MRowID = d.MRowID WHERE d.TransID = 'YPW'")
         Exec("DELETE FROM YP_tblWageCalc WHERE TransID = 'YPW'")
@@ -234,7 +238,6 @@ Public Class YPTests
         items.SetRowCellValue(0, "Emp1ID", "YPE1")
         items.SetRowCellValue(0, "Emp2ID", "YPE2")
         Session.Press(screen, "btnSave")
-        Exec("UPDATE YP_tblDailyWork w JOIN YP_tblDailyList d ON d.MRowID = w.MRowID SET w.ViewI3ID = 'YPROLL' WHERE d.TransID = 'YPW' AND d.DepartID = 'YPD1'")
         Session.Press(bar, "btnPrint")
         Call New Welvotro.SS.SS_clsSetup With {.UserID = JS_LoginID, .PortName = "", .IsPause2 = True}.DataSave()
         items = Session.Find(Of GridView)(screen, "dgbItem")
@@ -244,7 +247,7 @@ Public Class YPTests
             Sub(f)
                 Session.Enter(f, "nudKgGross", 41D)
                 Session.Enter(f, "nudKgPack2", 1D)
-                Session.Enter(f, "nudQtyUM1", 40D)
+                Session.Enter(f, "nudQtyUM3", 40D)
                 Session.Press(f, "btnSave")
             End Sub)
         Assert.Equal(2285D, CDec(Value("SELECT w.SalaQty1 FROM YP_tblDailyWork w JOIN YP_tblDailyList d ON d.MRowID = w.MRowID WHERE d.TransID = 'YPW' AND d.DepartID = 'YPD1'")))
@@ -281,6 +284,38 @@ Public Class YPTests
         Exec("INSERT IGNORE INTO MM_tblOrder (MRowID, OrderID, OrderDate, TransID) VALUES ('YPTMO', 'YPMO1', CURDATE(), 'MO')")
         Exec("INSERT IGNORE INTO MM_tblOrderF (RowID, MRowID, FItemID, QtyUM1, QtyUM2) VALUES ('YPTMOF1', 'YPTMO', 'YPITEM', 1000, 2000)")
         Exec("DELETE FROM YP_tblDailySche WHERE MachineID = 'YPMAC1'")
+    End Sub
+
+    ''' <summary>Puts order line mofRowID on machine YPMAC1 in line transID's schedule of today's day shift (YPD1, YPCAT).</summary>
+    Private Shared Sub Schedule(transID As String, mofRowID As String)
+        Exec("INSERT IGNORE INTO YP_tblDailyList (MRowID, TransID, DepartID, MacCateID, WorkDate, ShiftCode) VALUES ('YPTS" & transID & "', '" & transID & "', 'YPD1', 'YPCAT', CURDATE(), '1N')")
+        Exec("INSERT INTO YP_tblDailySche (RowID, MRowID, MachineID, MOfRowID, Time1, Time2, QtyUM1) SELECT 'YPTS" & transID & "', d.MRowID, 'YPMAC1', '" & mofRowID & "', NOW(), NOW(), 100 " &
+             "FROM YP_tblDailyList d WHERE d.TransID = '" & transID & "' AND d.DepartID = 'YPD1' AND d.MacCateID = 'YPCAT' AND d.WorkDate = CURDATE() AND d.ShiftCode = '1N'")
+    End Sub
+
+    ' YPCW, YPC41: the coating report's new line of a scheduled machine takes the schedule's order line; the day's quantity on it
+    ' clears that line of what the coating line owes, and the order's other line stays owed.
+    <Fact>
+    Public Sub DailyWorkCoated_ClearsTheScheduledOrderLine()
+        Orders()
+        Exec("INSERT IGNORE INTO MM_tblOrder (MRowID, OrderID, OrderDate, TransID) VALUES ('YPTMO3', 'YPMO3', CURDATE(), 'MO')")
+        Exec("INSERT IGNORE INTO MM_tblOrderF (RowID, MRowID, FItemID, QtyUM1) VALUES ('YPTMOF3', 'YPTMO3', 'YPITEM', 500), ('YPTMOF4', 'YPTMO3', 'YPITEM', 400)")
+        Exec("DELETE w FROM YP_tblDailyList d JOIN YP_tblDailyWork w ON w.MRowID = d.MRowID WHERE d.TransID = 'YPC' AND d.DepartID = 'YPD1' AND d.ShiftCode = '1N'")
+        Schedule("YPC", "YPTMOF3")
+        Dim screen = Session.Open("YPCW")
+        Session.Enter(screen, "slkDepartID", "YPD1")
+        Session.Enter(screen, "slkMacCateID", "YPCAT")
+        Session.Enter(screen, "optShift", "1N1")
+        Session.Press(Session.Find(Of Control)(screen, "JS_PrintBar1"), "btnPrint")
+        Session.Press(screen, "btnEdit")
+        Session.Find(Of GridView)(screen, "dgbItem").SetRowCellValue(0, "QtyUM1IV", 500D)
+        Click(Session.Find(Of GridView)(screen, "dgvEmp"))
+        Session.Press(screen, "btnSave")
+        screen = Session.Open("YPC41")
+        Session.Press(Session.Find(Of Control)(screen, "JS_PrintBar1"), "btnGrid")
+        Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
+        Assert.Equal({"400 400"}, Enumerable.Range(0, grid.RowCount).Select(Function(i) grid.GetDataRow(i)).Where(Function(r) CStr(r("OrderID")) = "YPMO3").
+                         Select(Function(r) CDec(r("QtyOrder")).ToString("0") & " " & CDec(r("QtyOwed")).ToString("0")))
     End Sub
 
     ''' <summary>Runs a press that opens a modal window of type T, and works that window while it is shown.</summary>
@@ -677,8 +712,8 @@ Public Class YPTests
         Assert.Empty(failed)
     End Sub
 
-    ' YPWP's and YPCR's Print preview the sheet in focus: a price sheet's line, not another sheet's, and a rate sheet's worker under
-    ' its department.
+    ' YPWP's and YPCR's Print preview the sheet in focus: a price sheet's line with its production line, not another sheet's, and a
+    ' rate sheet's worker under its department.
     <Fact>
     Public Sub WageSheets_PrintTheLinesOfTheSheetInFocus()
         Plant()
@@ -690,8 +725,8 @@ Public Class YPTests
         clear()
         ' The sheets' lists open on those the user made.
         Exec("INSERT INTO YP_tblWagePrice (MRowID, TransID, ApplyDate, CreatorID) VALUES ('YPT66P1', 'YPW', CURDATE(), '" & JS_LoginID & "'), ('YPT66P2', 'YPW', CURDATE(), '" & JS_LoginID & "')")
-        Exec("INSERT INTO YP_tblWagePriceItem (RowID, MRowID, ModelID, MachineID, StepID, PriceStd) VALUES ('YPT66P11', 'YPT66P1', 'YPMOD', 'YPMAC1', 'YPS1', 25), " &
-             "('YPT66P21', 'YPT66P2', 'YPMOD', 'YPMAC1', 'YPS2', 30)")
+        Exec("INSERT INTO YP_tblWagePriceItem (RowID, MRowID, ModelID, ProdLineID, MachineID, StepID, PriceStd) VALUES ('YPT66P11', 'YPT66P1', 'YPMOD', '', 'YPMAC1', 'YPS1', 25), " &
+             "('YPT66P12', 'YPT66P1', '', 'YPL1', '', 'YPS3', 27), ('YPT66P21', 'YPT66P2', 'YPMOD', '', 'YPMAC1', 'YPS2', 30)")
         Exec("INSERT INTO YP_tblWageRate (MRowID, TransID, DepartID, ApplyDate, CreatorID) VALUES ('YPT66R', 'YPC', 'YPD1', CURDATE(), '" & JS_LoginID & "')")
         Exec("INSERT INTO YP_tblWageRateDetail (RowID, MRowID, EmpRowID, EmpRate) VALUES ('YPT66R1', 'YPT66R', 'YPER1', 1.25)")
         Dim printed = Function(code As String, sheet As String)
@@ -704,7 +739,8 @@ Public Class YPTests
                       End Function
         Try
             Dim prices = printed("YPWP", "YPT66P1")
-            Assert.Contains(prices, Function(t) t.Contains(" YPMOD YPMAC1 Máy sợi 1   YPS1  25"))
+            Assert.Contains(prices, Function(t) t.Contains(" YPMOD  YPMAC1 Máy sợi 1    YPS1  25"))
+            Assert.Contains(prices, Function(t) t.Contains("  YPL1      YPS3  27"))
             Assert.DoesNotContain(prices, Function(t) t.Contains("YPS2"))
             Assert.Contains(printed("YPCR", "YPT66R"), Function(t) t.StartsWith("YPD1 Xưởng sợi thử ") AndAlso t.Contains(" YPE1 Công nhân thử 1.25"))
         Finally

@@ -128,7 +128,8 @@ BEGIN
                       AND (IFNULL(PickID, '') IN ('', '%', '<LISTED>') OR m.MachineID = PickID));
 END //
 
--- The machine lines: the saved ones, and a blank line for each machine of the choice that has none.
+-- The machine lines: the saved ones, and a blank line for each machine of the choice that has none, on the first order line
+-- that the shift's schedule holds for the machine, with its item and the item's units.
 CREATE PROCEDURE YP_spDailyWork_Load(IN SessionID VARCHAR(20), IN MRowID VARCHAR(20), IN ModelID VARCHAR(25),
 IN ProdLineID VARCHAR(10),
     IN MachineID VARCHAR(25), IN ShiftSub VARCHAR(5))
@@ -157,11 +158,15 @@ BEGIN
            IFNULL(i.IsAbc, 0) AS IsAbc, 0 AS Factor2M, 0 AS Factor3M, 0 AS FactorQ
       FROM (SELECT t.* FROM YP_tblDailyWork t WHERE t.MRowID = MRowID AND t.ShiftSub = ShiftSub
             UNION ALL
-            SELECT REPLACE(UUID(), '-', ''), MRowID, ShiftSub, c.MachineID, '', '', '', '', 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0,
-            '', '', '', 0, 0, 0,
+            SELECT REPLACE(UUID(), '-', ''), MRowID, ShiftSub, c.MachineID, IFNULL(sf.FItemID, ''), '', IFNULL(si.UMID1, ''),
+            IFNULL(si.UMID2, ''), 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0,
+            '', '', IFNULL(sf.RowID, ''), 0, 0, 0,
                    0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, 0, '', '', '', '', '', '', '', '', '', '', '',
                    '', '', '2000-01-01', '2000-01-01'
               FROM EM_tblMachine c
+              LEFT JOIN MM_tblOrderF sf ON sf.RowID = (SELECT s.MOfRowID FROM YP_tblDailySche s WHERE s.MRowID = MRowID
+                                                        AND s.MachineID = c.MachineID ORDER BY s.Time1 LIMIT 1)
+              LEFT JOIN CL_tblItemList si ON si.ItemID = sf.FItemID
              WHERE c.IsLocked = 0 AND YP_fnDailyMac(MRowID, c.MachineID, ModelID, ProdLineID, MachineID)
                AND NOT EXISTS (SELECT 1 FROM YP_tblDailyWork t WHERE t.MRowID = MRowID AND t.ShiftSub = ShiftSub AND t.MachineID = c.MachineID)) w
       LEFT JOIN EM_tblMachine m ON m.MachineID = w.MachineID
@@ -221,7 +226,8 @@ BEGIN
 END //
 
 -- Puts the session's lines in place of the report's lines of the chosen machines (a machine line with no quantity and no
--- running hours is left out) and its workers in place of the workers (the grid's blank last row is left out).
+-- running hours is left out; a line whose screen sends no item or units keeps its order line's item and the item's units)
+-- and its workers in place of the workers (the grid's blank last row is left out).
 CREATE PROCEDURE YP_spDailyWork_Save(IN SessionID VARCHAR(20), IN MRowID VARCHAR(20), IN ModelID VARCHAR(25),
 IN ProdLineID VARCHAR(10),
     IN MachineID VARCHAR(25), IN ShiftSub VARCHAR(5), IN CreatorID VARCHAR(20), IN MenuID VARCHAR(20))
@@ -237,7 +243,8 @@ BEGIN
            Step4ID, TimeStart, TimeEnd)
     SELECT IF(EXISTS (SELECT 1 FROM YP_tblDailyWork o WHERE o.RowID = t.RowID), REPLACE(UUID(), '-', ''), t.RowID), MRowID,
     ShiftSub,
-           t.MachineID, t.ViewI3ID, t.StepID, t.UMID1, t.UMID2, t.DenierStd, t.DenierWrk, t.QtyUM1IV, t.QtyUM2IV, t.AdjQty1,
+           t.MachineID, IF(t.ViewI3ID = '', IFNULL(f.FItemID, ''), t.ViewI3ID), t.StepID, IF(t.UMID1 = '', IFNULL(i.UMID1, ''), t.UMID1),
+           IF(t.UMID2 = '', IFNULL(i.UMID2, ''), t.UMID2), t.DenierStd, t.DenierWrk, t.QtyUM1IV, t.QtyUM2IV, t.AdjQty1,
            t.AdjQty2,
            t.SpeedMac, t.SpeedRoll, t.HourRun, t.HourStop, t.YarnThrd, t.AdjNote, t.Remark, t.MOfRowID, t.MinRun, t.MinStop,
            t.Speed,
@@ -247,6 +254,8 @@ BEGIN
            t.WorkHour, t.IdentityID, t.EmpRow1ID, t.EmpRow2ID, t.EmpRow3ID, t.EmpRow4ID, t.Kind1ID, t.Kind2ID, t.Kind3ID,
            t.Kind4ID, t.Step1ID, t.Step2ID, t.Step3ID, t.Step4ID, t.TimeStart, t.TimeEnd
       FROM YP_tmpDailyWork t
+      LEFT JOIN MM_tblOrderF f ON f.RowID = t.MOfRowID
+      LEFT JOIN CL_tblItemList i ON i.ItemID = IF(t.ViewI3ID = '', f.FItemID, t.ViewI3ID)
      WHERE t.SessionID = SessionID AND (t.QtyUM1IV <> 0 OR t.QtyUM2IV <> 0 OR t.AdjQty1 <> 0 OR t.AdjQty2 <> 0 OR t.HourRun <> 0 OR t.MinRun <> 0
            OR t.SalaQty1 <> 0 OR t.QtyUM3IV <> 0 OR t.EmpRow1ID <> '');
     DELETE e FROM YP_tblDailyEmp e

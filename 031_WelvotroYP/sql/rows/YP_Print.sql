@@ -138,7 +138,7 @@ CALL YP_spRowsPrint('YPP34', N'Bảng kê hệ số lương', 'SELECT * FROM [z@
 CALL YP_spRowsPrint('YPR34', N'Bảng kê hệ số lương', 'SELECT * FROM [z@OutputName_YP_tmp34Rate] ORDER BY DepartID, ModelID, ProdLineID, MachineID, EmpID', @Rate);
 
 -- The wage prices in force (35).
-SET @Price = 'ApplyDate:Ngày áp dụng,ModelID:Kiểu máy,MachineID:Máy,MachineName1:Tên máy,KindID:Loại,ItemID:Mã hàng,StepID:Công đoạn,UMID:ĐVT,PriceStd:Đơn giá chuẩn:R,PriceRate:Hệ số:R,PriceOver:Đơn giá vượt:R';
+SET @Price = 'ApplyDate:Ngày áp dụng,ModelID:Kiểu máy,ProdLineID:Dây chuyền,MachineID:Máy,MachineName1:Tên máy,KindID:Loại,SeriesID:Series,ItemID:Mã hàng,StepID:Công đoạn,UMID:ĐVT,PriceStd:Đơn giá chuẩn:R,PriceRate:Hệ số:R,PriceOver:Đơn giá vượt:R';
 CALL YP_spRowsPrint('YPY35', N'Bảng kê đơn giá tính lương', 'SELECT * FROM [z@OutputName_YP_tmp35Price] ORDER BY ModelID, MachineID, ItemID', @Price);
 CALL YP_spRowsPrint('YPW35', N'Bảng kê đơn giá tính lương', 'SELECT * FROM [z@OutputName_YP_tmp35Price] ORDER BY ModelID, MachineID, ItemID', @Price);
 CALL YP_spRowsPrint('YPC35', N'Bảng kê đơn giá tính lương', 'SELECT * FROM [z@OutputName_YP_tmp35Price] ORDER BY ModelID, MachineID, ItemID', @Price);
@@ -203,7 +203,7 @@ UPDATE FR_tblFastReportSQL q SET q.MRowID = IF(q.MRowID = 'FRYPVW401', '20100716
 
 -- The wage price and rate sheets' prints (YP?P, YP?R: YP_clsWagePrice's and YP_clsWageRate's ListPrint), the lines of the sheets that
 -- the print's selection (CZ_tblSelectedList under @SessionID) names, in the columns of the prices and rates in force (35, 34).
-SET @PriceSheet = 'SELECT w.ApplyDate, d.ModelID, d.MachineID, IFNULL(c.MachineName1, '''') AS MachineName1, d.KindID, d.ItemID, d.StepID, d.UMID, d.PriceStd, d.PriceRate, d.PriceOver FROM YP_tblWagePrice w JOIN CZ_tblSelectedList s ON s.SessionID = @SessionID AND s.MRowID = w.MRowID JOIN YP_tblWagePriceItem d ON d.MRowID = w.MRowID LEFT JOIN EM_tblMachine c ON c.MachineID = d.MachineID ORDER BY w.ApplyDate, d.ModelID, d.ProdLineID, d.MachineID, d.ItemID, d.StepID';
+SET @PriceSheet = 'SELECT w.ApplyDate, d.ModelID, d.ProdLineID, d.MachineID, IFNULL(c.MachineName1, '''') AS MachineName1, d.KindID, d.SeriesID, d.ItemID, d.StepID, d.UMID, d.PriceStd, d.PriceRate, d.PriceOver FROM YP_tblWagePrice w JOIN CZ_tblSelectedList s ON s.SessionID = @SessionID AND s.MRowID = w.MRowID JOIN YP_tblWagePriceItem d ON d.MRowID = w.MRowID LEFT JOIN EM_tblMachine c ON c.MachineID = d.MachineID ORDER BY w.ApplyDate, d.ModelID, d.ProdLineID, d.MachineID, d.ItemID, d.StepID';
 SET @RateSheet = 'SELECT w.DepartID, IFNULL(o.ObjectName1, '''') AS DepartName, w.ApplyDate, d.ModelID, d.ProdLineID, d.MachineID, d.KindID, IFNULL(e.EmpID, '''') AS EmpID, IFNULL(e.EmpName, '''') AS EmpName, d.EmpRate FROM YP_tblWageRate w JOIN CZ_tblSelectedList s ON s.SessionID = @SessionID AND s.MRowID = w.MRowID JOIN YP_tblWageRateDetail d ON d.MRowID = w.MRowID LEFT JOIN CL_tblObjectList o ON o.ObjectID = w.DepartID LEFT JOIN HR_tblEmpList e ON e.EmpRowID = d.EmpRowID ORDER BY w.ApplyDate, w.DepartID, d.ModelID, d.ProdLineID, d.MachineID, e.EmpID';
 CALL YP_spRowsPrint('YPYP', N'Bảng giá lương', @PriceSheet, @Price);
 CALL YP_spRowsPrint('YPWP', N'Bảng giá lương', @PriceSheet, @Price);
