@@ -387,7 +387,7 @@ Namespace FastReport
                 Dim headers As New List(Of TextObject)
                 For Each band In _objects.OfType(Of BandBase)().Where(Function(b) IsWithin(b, page) AndAlso b.Visible)
                     If band.Element.Ancestors("GroupHeaderBand").Any() Then Continue For
-                    Dim texts = _objects.OfType(Of TextObject)().Where(Function(t) t.Visible AndAlso NearestBand(t) Is band).ToList()
+                    Dim texts = TextsOf(band)
                     Dim kind = band.Element.Name.LocalName
                     If TypeOf band Is DataBand Then
                         PrepareData(DirectCast(band, DataBand), texts, headers)
@@ -430,6 +430,11 @@ Namespace FastReport
             Return DirectCast(p, BandBase)
         End Function
 
+        ''' The visible texts whose nearest band is band.
+        Private Function TextsOf(band As BandBase) As List(Of TextObject)
+            Return _objects.OfType(Of TextObject)().Where(Function(t) t.Visible AndAlso NearestBand(t) Is band).ToList()
+        End Function
+
         ''' The texts as lines: those at about the same height make one line, left to right.
         Private Sub FlushLines(texts As List(Of TextObject), row As DataRow, Optional bold As Boolean = False)
             For Each line In texts.GroupBy(Function(t) CInt(Math.Round(t.Top / 5))).OrderBy(Function(g) g.Key)
@@ -448,7 +453,7 @@ Namespace FastReport
                 Return
             End If
             Dim condition As New TextObject(New XElement("TextObject", New XAttribute("Text", group.Attr("Condition"))))
-            Dim lines = _objects.OfType(Of TextObject)().Where(Function(t) t.Visible AndAlso NearestBand(t) Is band).ToList()
+            Dim lines = TextsOf(band)
             For Each rows In source.Table.Rows.Cast(Of DataRow).Where(Function(r) r.RowState <> DataRowState.Deleted).GroupBy(Function(r) Evaluate(condition, r))
                 FlushLines(texts, rows.First())
                 PrepareData(band, lines, headers, rows)
