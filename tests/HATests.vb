@@ -360,7 +360,7 @@ Public Class HATests
     Public Sub Prints_PreviewTheReportsRows(code As String, opt As Byte, template As String, expected As String)
         Batches()
         TimeRows()
-        Exec("UPDATE HS_tblSalary SET WorkDayO = 1, SalaryAmt1 = 4000000, SalaryAmt2 = 1000000, SalaryAmt = 5000000 WHERE EmpRowID = 'HAT1'")
+        Exec("UPDATE HS_tblSalary SET WorkDayO = 1, SalaryAmt1 = 4000000, SalaryAmt1S = 4000000, SalaryAmt2 = 1000000, SalaryAmt2S = 1000000, SalaryAmt = 5000000 WHERE EmpRowID = 'HAT1'")
         Exec("INSERT INTO HR_tblEmpQuit (RowID, EmpRowID, QuitID, Date1) SELECT 'HAT1', 'HAT1', 'Q1', p.Date1 + INTERVAL 9 DAY FROM AD_tblPeriodList p WHERE p.PeriodID = '" & JS_PeriodID & "'")
         Exec("DELETE FROM HS_tblPaymentDetail WHERE MRowID = 'HATV'") : Exec("DELETE FROM HS_tblPayment WHERE MRowID = 'HATV'")
         Exec("INSERT INTO HS_tblPayment (MRowID, BranchID, PeriodID, IsAdvance) VALUES ('HATV', 'CN01', '" & JS_PeriodID & "', 1)")

@@ -18,6 +18,7 @@ Public Class HSTests
         Next
         Exec("DELETE FROM HT_tblItemDetail WHERE MRowID LIKE 'HST%'") : Exec("DELETE FROM HT_tblItem WHERE MRowID LIKE 'HST%'")
         Exec("DELETE FROM HT_tblItemEmp WHERE MRowID LIKE 'HST%'")
+        Exec("DELETE FROM HT_tblTimeDetail WHERE MRowID LIKE 'HST%'") : Exec("DELETE FROM HT_tblTime WHERE MRowID LIKE 'HST%'")
     End Sub
 
     Private Shared Sub Exec(sql As String)
@@ -160,6 +161,49 @@ Public Class HSTests
         Assert.Equal("230000 150000", Amount("HS_tblSalary", "SalaryAmt2", "EmpRowID = 'HST1'") & " " & Amount("HS_tblSalary", "SalaryAmt2", "EmpRowID = 'HST2'"))
     End Sub
 
+    ' HS98 with its check: HST2's 40 pieces have a rate sheet for their series only for HST1 (its staff), so the check shows them for
+    ' HST2 and the run stops before paying anyone.
+    <Fact>
+    Public Sub MasterCalc_StopsOnAPieceNoSheetPricesForItsWorker()
+        Staff()
+        Dim p = "'" & JS_PeriodID & "'"
+        Exec("INSERT INTO HT_tblItem (MRowID, MenuID, BranchID, PeriodID, PeriodID1, PeriodID2, WorkDate) SELECT 'HSTI', 'HT22', 'CN01', " & p & ", '', '', p.Date2 " &
+             "FROM AD_tblPeriodList p WHERE p.PeriodID = " & p & " UNION ALL SELECT 'HSTR', 'HTP', 'CN01', '', " & p & ", " & p & ", NULL")
+        Exec("INSERT INTO HT_tblItemDetail (MRowID, EmpRowID, SeriesID, QtyUM, Price1) VALUES ('HSTI', 'HST2', 'HSTS', 40, 0), ('HSTR', '', 'HSTS', 0, 2300)")
+        Exec("INSERT INTO HT_tblItemEmp (MRowID, EmpRowID) VALUES ('HSTR', 'HST1')")
+        Dim shown As String = Nothing
+        OnDialog(Of Welvotro.HS.HS_frmMaster_Calc)(
+            Sub(f) OnDialog(Of Welvotro.AP.AP_frmShowData)(Sub(d)
+                                                              Dim g = Session.Find(Of GridView)(d, "dgbData")
+                                                              shown = String.Join(" ", Enumerable.Range(0, g.RowCount).Select(Function(i) g.GetRowCellValue(i, "EmpID") & "/" & g.GetRowCellValue(i, "SeriesID")))
+                                                          End Sub, Sub() Session.Press(f, "btnPrint")),
+            Sub() Welvotro.AP.AP_Menu.MenuMdi(New JS_MenuAllow With {.MenuID = "HS98"}))
+        Assert.Equal("HST2/HSTS", shown)
+        Assert.Equal(0L, CLng(Scalar("SELECT COUNT(*) FROM HS_tblSalary WHERE EmpRowID LIKE 'HST%'")))
+    End Sub
+
+    ' HS99 then HS31, in a month without overtime and again after HST1 works 2 hours over his 8-hour shift (overtime factor 1.5) on the
+    ' period's first day: his time pay on normal days is the first month's pay; the 2 hours at his hour's pay (10,000,000 / 26 / 8) are
+    ' his extra hours' pay and half of that his overtime's, all within his time pay.
+    <Fact>
+    Public Sub SalarySumM_ShowsTheTimePayByKind()
+        Staff()
+        Dim report = Session.Open("HS31")
+        Dim grid = Session.Find(Of GridView)(report, "dgbGrid")
+        Run(Of Welvotro.HS.HS_frmMaster_Calc)("HS99", Sub(f) Session.Enter(f, "chkIsCheck", False))
+        Session.Press(report, "btnGrid")
+        Dim plain = Cells(grid, "SalaryAmt1")
+        Exec("REPLACE INTO HT_tblShiftList (ShiftID, ShiftName1, ShiftWork, ShiftHour, Factor2) VALUES ('HSTW', 'Ca thử', 1, 8, 1.5)")
+        Exec("INSERT INTO HT_tblTime (MRowID, MenuID, BranchID) VALUES ('HSTT', 'HTV', 'CN01')")
+        Exec("INSERT INTO HT_tblTimeDetail (MRowID, EmpRowID, ShiftID, WorkDate, WorkHour1, WorkHourT1) SELECT 'HSTT', 'HST1', 'HSTW', p.Date1, 10, 2 " &
+             "FROM AD_tblPeriodList p WHERE p.PeriodID = '" & JS_PeriodID & "'")
+        Run(Of Welvotro.HS.HS_frmMaster_Calc)("HS99", Sub(f) Session.Enter(f, "chkIsCheck", False))
+        Session.Press(report, "btnGrid")
+        Assert.Equal(plain, Cells(grid, "SalaryAmt1S"))
+        Assert.Equal("HST1=96154 HST1=48077 HST1=10144231", Cells(grid, "SalaryAmt1A").Split(" "c)(0) & " " & Cells(grid, "SalaryAmt1T").Split(" "c)(0) & " " &
+                     Cells(grid, "SalaryAmt1").Split(" "c)(0))
+    End Sub
+
     ' HSV then HS93: the advance amount set for HST1 is what the advance run pays him; HST2, with none, gets his basic pay's share
     ' up to the advance date (the period's end) at 100 %, rounded to thousands. A second run replaces the first's slip.
     <Fact>
@@ -289,14 +333,15 @@ Public Class HSTests
         Assert.Equal("2000000", Amount("HS_tblSalary", "AdvanceAmt", "EmpRowID = 'HST1' AND PeriodID = '" & JS_PeriodID & "'"))
     End Sub
 
-    ' HS95 then HS69: each employee's monthly time pay of the year, its average over the months paid and the bonus at the rate.
+    ' HS95 then HS69: each employee's monthly time pay of the year, its overtime above 100 % with it (the box ticked), its average over
+    ' the months paid and the bonus at the rate.
     <Fact>
     Public Sub BonusYear_AveragesTheMonthsPaidAndPaysTheRate()
         Staff()
         Dim year = CStr(Today.Year)
-        Exec("INSERT INTO HS_tblSalary (PeriodID, EmpRowID, SalaryAmt1, Allowance) VALUES ('" & year & "/01', 'HST1', 9000000, 500000), ('" & year & "/02', 'HST1', 11000000, 0), ('" &
-             year & "/02', 'HST2', 6000000, 0)")
-        Run(Of Welvotro.HS.HS_frmBonusYear_Calc)("HS95")
+        Exec("INSERT INTO HS_tblSalary (PeriodID, EmpRowID, SalaryAmt1, SalaryAmt1T, Allowance) VALUES ('" & year & "/01', 'HST1', 9000000, 0, 500000), ('" & year &
+             "/02', 'HST1', 11000000, 1000000, 0), ('" & year & "/02', 'HST2', 6000000, 0, 0)")
+        Run(Of Welvotro.HS.HS_frmBonusYear_Calc)("HS95", Sub(f) Session.Enter(f, "chkIsSalaryTN", True))
         Dim report = Session.Open("HS69")
         Session.Press(report, "btnGrid")
         Dim grid = Session.Find(Of GridView)(report, "dgvView")

@@ -28,16 +28,18 @@ CREATE TABLE HS_tblAllowanceDetail (
 DELIMITER //
 
 -- The kinds picked on the dialog (CZ_tblSelectedList under SessionID, EntryID the kind): each employee's amounts of those kinds
--- in the period become his Allowance in the salary results (a row is added for one with none yet).
+-- in the period become his Allowance in the salary results (a row is added for one with none yet): AllowanceM those of the kinds fixed
+-- by the month (CalcID C03), AllowanceP the others.
 CREATE PROCEDURE HS_spAllowanceA_Run(IN SessionID VARCHAR(20), IN PeriodID VARCHAR(10), IN IsAudit BOOLEAN, IN CreatorID VARCHAR(20))
 BEGIN
-    INSERT INTO HS_tblSalary (PeriodID, EmpRowID, Allowance)
-    SELECT PeriodID, d.EmpRowID, SUM(d.Amount)
+    INSERT INTO HS_tblSalary (PeriodID, EmpRowID, Allowance, AllowanceM, AllowanceP)
+    SELECT PeriodID, d.EmpRowID, SUM(d.Amount), SUM(IF(k.CalcID = 'C03', d.Amount, 0)), SUM(IF(k.CalcID = 'C03', 0, d.Amount))
       FROM HS_tblAllowance a
       JOIN HS_tblAllowanceDetail d ON d.MRowID = a.MRowID AND d.SessionID = ''
+      LEFT JOIN HR_tblAllowance k ON k.AllowanceID = a.AllowanceID
      WHERE a.PeriodID = PeriodID AND a.AllowanceID IN (SELECT c.EntryID FROM CZ_tblSelectedList c WHERE c.SessionID = SessionID)
      GROUP BY d.EmpRowID
-    ON DUPLICATE KEY UPDATE Allowance = VALUES(Allowance);
+    ON DUPLICATE KEY UPDATE Allowance = VALUES(Allowance), AllowanceM = VALUES(AllowanceM), AllowanceP = VALUES(AllowanceP);
 END //
 
 -- HA64/HS41: each employee's allowance amounts of the periods between the dates (AllowanceID: one kind, or all), the taxable

@@ -114,8 +114,9 @@ BEGIN
 END //
 
 -- Each employee of the departments (BranchID: one branch, '' all) with his pay of each month of YearID from the salary results: the
--- time pay (IsSalaryS), the product pay (IsSalaryA), the bonus pay (IsSalaryBSC), the allowances (IsAllowance), less the insurance
--- (IsInsur) and the union fee (IsUFee); the average is over the months he was paid; written to HS_tmpBonus.
+-- time pay at 100 % (IsSalaryS), the product pay at 100 % (IsSalaryA), the pay above 100 % of overtime and nights (IsSalaryTN), the bonus
+-- pay (IsSalaryBSC), the allowances (IsAllowance), less the insurance (IsInsur) and the union fee (IsUFee); the average is over the months
+-- he was paid; written to HS_tmpBonus.
 CREATE PROCEDURE HS_spBonusYear_Rows(IN BranchID VARCHAR(10), IN DepartID VARCHAR(50), IN YearID VARCHAR(10), IN BonusRate DECIMAL(18,2),
     IN IsSalaryS BOOLEAN, IN IsSalaryA BOOLEAN, IN IsSalaryTN BOOLEAN, IN IsSalaryBSC BOOLEAN, IN IsAllowance BOOLEAN, IN IsInsur BOOLEAN, IN IsUFee BOOLEAN)
 BEGIN
@@ -132,7 +133,8 @@ BEGIN
                SUM(IF(MONTH(p.Date2) = 11, m.Amt, 0)) AS SalaryAmt11, SUM(IF(MONTH(p.Date2) = 12, m.Amt, 0)) AS SalaryAmt12,
                SUM(m.Amt) AS SalaryAmt, COUNT(DISTINCT IF(m.Amt <> 0, p.PeriodID, NULL)) AS Months
           FROM (SELECT s.EmpRowID, s.PeriodID,
-                       IF(IsSalaryS, s.SalaryAmt1, 0) + IF(IsSalaryA, s.SalaryAmt2, 0) + IF(IsSalaryBSC, s.BonusAmt, 0)
+                       IF(IsSalaryS, s.SalaryAmt1 - s.SalaryAmt1T - s.SalaryAmt1N, 0) + IF(IsSalaryA, s.SalaryAmt2 - s.SalaryAmt2T - s.SalaryAmt2N, 0)
+                       + IF(IsSalaryTN, s.SalaryAmt1T + s.SalaryAmt1N + s.SalaryAmt2T + s.SalaryAmt2N, 0) + IF(IsSalaryBSC, s.BonusAmt, 0)
                        + IF(IsAllowance, s.Allowance, 0) - IF(IsInsur, s.InsurAmt, 0) - IF(IsUFee, s.UnionAmt, 0) AS Amt
                   FROM HS_tblSalary s) m
           JOIN AD_tblPeriodList p ON p.PeriodID = m.PeriodID AND p.iPeriodic = 1 AND YEAR(p.Date2) = YearID

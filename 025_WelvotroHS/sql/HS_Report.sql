@@ -69,7 +69,7 @@ BEGIN
     CALL HR_spOutput(OutputName, 'HS_tmpSalaryItem2', IsReturn);
 END //
 
--- HS35: time and product pay side by side, each employee and period between the dates.
+-- HS35: time and product pay side by side, each employee and period between the dates (its normal days' time pay with the paid leave's).
 CREATE PROCEDURE HS_rptSalaryBoth(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(50), IN EmpID VARCHAR(20),
     IN ShiftID VARCHAR(20), IN IsAudit BOOLEAN, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN UserID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
@@ -78,9 +78,8 @@ BEGIN
     CALL HS_spSalaryRows(vP1, vP2, DepartID, EmpID);
     DROP TEMPORARY TABLE IF EXISTS HR_tmpOut;
     CREATE TEMPORARY TABLE HR_tmpOut AS
-    SELECT r.BranchID, r.DepartID, r.DepartName, r.EmpID, r.EmpName, r.PeriodID, r.Workdate, r.SalaryAmt1 AS SalaryAmt1S, 0.00 AS SalaryAmt1A,
-           0.00 AS SalaryAmt1T, 0.00 AS SalaryAmt1N, r.SalaryAmt1, r.SalaryAmt2 AS SalaryAmt2S, 0.00 AS SalaryAmt2A, 0.00 AS SalaryAmt2T,
-           0.00 AS SalaryAmt2N, r.SalaryAmt2, r.SalaryAmt, r.SexName1, r.JobTitleName1, r.ObjectName1
+    SELECT r.BranchID, r.DepartID, r.DepartName, r.EmpID, r.EmpName, r.PeriodID, r.Workdate, r.SalaryAmt1O + r.SalaryAmt1S AS SalaryAmt1S,
+           r.SalaryAmt1A, r.SalaryAmt1T, r.SalaryAmt1N, r.SalaryAmt1, r.SalaryAmt2S, r.SalaryAmt2A, r.SalaryAmt2T, r.SalaryAmt2N, r.SalaryAmt2, r.SalaryAmt, r.SexName1, r.JobTitleName1, r.ObjectName1
       FROM HS_tmpRows r ORDER BY r.DepartID, r.EmpID, r.PeriodID;
     DROP TEMPORARY TABLE IF EXISTS HS_tmpRows;
     CALL HR_spOutput(OutputName, 'HS_tmpSalaryBoth2', IsReturn);

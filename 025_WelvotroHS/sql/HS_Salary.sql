@@ -1,5 +1,8 @@
 -- HS salary results: one row an employee and period, written by the salary calculation (HAZ2/HS_spMaster_Calc), with the
 -- rates it used and the totals that the summary reports, the pay slips and HA's payment batches read (Allowance: the allowance calculation's part; RemainAmt: net pay).
+-- The pay by kind adds up to its total: time pay SalaryAmt1 = SalaryAmt1O (paid leave) + 1S (normal days) + 1A (extra hours at 100 %)
+-- + 1T (their overtime rate above 100 %) + 1N (the night rate above 100 %); piece pay SalaryAmt2 = 2S (the pieces) + 2A + 2T + 2N;
+-- Allowance = AllowanceM (kinds fixed by the month, CalcID C03) + AllowanceP (the other kinds).
 
 CREATE TABLE HS_tblSalary (
     PeriodID    VARCHAR(10)   NOT NULL,
@@ -12,8 +15,13 @@ CREATE TABLE HS_tblSalary (
     OffDay2     DECIMAL(18,2) NOT NULL DEFAULT 0,
     SalaryAmt1  DECIMAL(18,2) NOT NULL DEFAULT 0,
     SalaryAmt2  DECIMAL(18,2) NOT NULL DEFAULT 0,
+    SalaryAmt1O DECIMAL(18,2) NOT NULL DEFAULT 0, SalaryAmt1S DECIMAL(18,2) NOT NULL DEFAULT 0, SalaryAmt1A DECIMAL(18,2) NOT NULL DEFAULT 0,
+    SalaryAmt1T DECIMAL(18,2) NOT NULL DEFAULT 0, SalaryAmt1N DECIMAL(18,2) NOT NULL DEFAULT 0, SalaryAmt2S DECIMAL(18,2) NOT NULL DEFAULT 0,
+    SalaryAmt2A DECIMAL(18,2) NOT NULL DEFAULT 0, SalaryAmt2T DECIMAL(18,2) NOT NULL DEFAULT 0, SalaryAmt2N DECIMAL(18,2) NOT NULL DEFAULT 0,
     SalaryAmt   DECIMAL(18,2) NOT NULL DEFAULT 0,
     Allowance   DECIMAL(18,2) NOT NULL DEFAULT 0,
+    AllowanceM  DECIMAL(18,2) NOT NULL DEFAULT 0,
+    AllowanceP  DECIMAL(18,2) NOT NULL DEFAULT 0,
     BonusAmt    DECIMAL(18,2) NOT NULL DEFAULT 0,
     IncomeAmt1  DECIMAL(18,2) NOT NULL DEFAULT 0,
     IncomeAmt2  DECIMAL(18,2) NOT NULL DEFAULT 0,
@@ -39,7 +47,8 @@ BEGIN
     DROP TEMPORARY TABLE IF EXISTS HR_tmpOut;
     CREATE TEMPORARY TABLE HR_tmpOut AS
     SELECT e.BranchID3 AS BranchID, e.DepartID3 AS DepartID, e.DepartName, e.EmpID, e.EmpName, e.JobTitleName1, s.PeriodID,
-           s.WorkDayO, s.WorkDayB, s.OffDay2, s.SalaryAmt1, s.SalaryAmt2, s.SalaryAmt, s.Allowance, s.BonusAmt, s.IncomeAmt1, s.IncomeAmt2,
+           s.WorkDayO, s.WorkDayB, s.OffDay2, s.SalaryAmt1O, s.SalaryAmt1S, s.SalaryAmt1A, s.SalaryAmt1T, s.SalaryAmt1N, s.SalaryAmt1, s.SalaryAmt2S,
+           s.SalaryAmt2A, s.SalaryAmt2T, s.SalaryAmt2N, s.SalaryAmt2, s.SalaryAmt, s.AllowanceM, s.AllowanceP, s.Allowance, s.BonusAmt, s.IncomeAmt1, s.IncomeAmt2,
            s.InsurAmt, s.UnionAmt, s.AmountPIT, s.AdvanceAmt, s.RemainAmt
       FROM HS_tblSalary s
       JOIN HR_tmpEmp e ON e.EmpRowID = s.EmpRowID
@@ -65,6 +74,9 @@ BEGIN
     CREATE TEMPORARY TABLE HR_tmpOut AS
     SELECT e.BranchID3 AS BranchID, e.DepartID3 AS DepartID, e.DepartName, e.EmpID, e.EmpName, e.JobTitleName1,
            SUM(s.WorkDayO) AS WorkDayO, SUM(s.WorkDayB) AS WorkDayB, SUM(s.OffDay2) AS OffDay, SUM(s.SalaryAmt1) AS SalaryAmt1,
+           SUM(s.SalaryAmt1O) AS SalaryAmt1O, SUM(s.SalaryAmt1S) AS SalaryAmt1S, SUM(s.SalaryAmt1A) AS SalaryAmt1A, SUM(s.SalaryAmt1T) AS SalaryAmt1T,
+           SUM(s.SalaryAmt1N) AS SalaryAmt1N, SUM(s.SalaryAmt2S) AS SalaryAmt2S, SUM(s.SalaryAmt2A) AS SalaryAmt2A, SUM(s.SalaryAmt2T) AS SalaryAmt2T,
+           SUM(s.SalaryAmt2N) AS SalaryAmt2N, SUM(s.AllowanceM) AS AllowanceM, SUM(s.AllowanceP) AS AllowanceP,
            SUM(s.SalaryAmt2) AS SalaryAmt2, SUM(s.SalaryAmt) AS SalaryAmt, SUM(s.Allowance) AS Allowance, SUM(s.BonusAmt) AS BonusAmt,
            SUM(s.IncomeAmt1) AS IncomeAmt1, SUM(s.IncomeAmt2) AS IncomeAmt2, SUM(s.InsurAmt) AS InsurAmt, SUM(s.UnionAmt) AS UnionAmt,
            SUM(s.AmountPIT) AS AmountPIT, SUM(s.AdvanceAmt) AS AdvanceAmt, SUM(s.RemainAmt) AS RemainAmt
@@ -127,8 +139,9 @@ BEGIN
     DROP TEMPORARY TABLE IF EXISTS HR_tmpOut;
     CREATE TEMPORARY TABLE HR_tmpOut AS
     SELECT e.BranchID3 AS BranchID, e.DepartID3 AS DepartID, e.DepartName, e.EmpID, e.EmpName, e.JobTitleName1, s.PeriodID,
-           s.SalaryBasic, s.SalaryInsur, s.SalaryBonus, s.WorkDayO, s.WorkDayB, s.OffDay2, s.SalaryAmt1, s.SalaryAmt2, s.SalaryAmt,
-           s.Allowance, s.BonusAmt, s.IncomeAmt1, s.IncomeAmt2, s.InsurAmt, s.UnionAmt, s.AmountPIT, s.AdvanceAmt, s.RemainAmt,
+           s.SalaryBasic, s.SalaryInsur, s.SalaryBonus, s.WorkDayO, s.WorkDayB, s.OffDay2, s.SalaryAmt1O, s.SalaryAmt1S, s.SalaryAmt1A, s.SalaryAmt1T,
+           s.SalaryAmt1N, s.SalaryAmt1, s.SalaryAmt2S, s.SalaryAmt2A, s.SalaryAmt2T, s.SalaryAmt2N, s.SalaryAmt2, s.SalaryAmt,
+           s.AllowanceM, s.AllowanceP, s.Allowance, s.BonusAmt, s.IncomeAmt1, s.IncomeAmt2, s.InsurAmt, s.UnionAmt, s.AmountPIT, s.AdvanceAmt, s.RemainAmt,
            e.EmpRowID, IF(e.O_Email = '', e.P_Email, e.O_Email) AS EmpEmail,
            IFNULL((SELECT MIN(f.MRowID) FROM FR_tblFastReport f WHERE f.ReportID = 'HS36'), '') AS MailRowID
       FROM HS_tblSalary s
@@ -148,10 +161,14 @@ DELIMITER //
 -- the period's end (basic, insurance and bonus pay, standard days iDayStd, 26 when none, the insurance and tax flags and the PIT table),
 -- the days employed in the period (from entry or to leaving, on the standard days), the dependants for tax (HR_tblEmpFamily.IsPIT);
 -- from HI's setup the employee's shares of the insurance, on the insurance pay up to each cap; from HS's own slips the advances paid
--- and the loan repayments of the period; from HT the piece pay SalaryAmt2, the period's pieces (HT_spItemLines) each at the rate that HT92's
--- check finds for it (HT_spViewCheck22: the latest rate sheet, HTP, in force with its item, series and step), a sheet whose staff names the
--- employee before one that names no staff, and none whose staff leaves him out. Net pay RemainAmt = income -
--- insurance - union fee - income tax - advances.
+-- and the loan repayments of the period; from HT the piece pay SalaryAmt2S, the period's pieces (HT_spItemLines) each at its rate for the
+-- employee (HT_fnItemPrice, by which HT92's check HT_spViewCheck22 finds the pieces left unpriced), and from HT's time lines
+-- (HT_spTimeLines) the paid leave days OffDay2, whose share of the days' pay is SalaryAmt1O (the rest SalaryAmt1S), and the hours beyond
+-- the days' pay at the hour's pay (basic pay / standard days * the shift's days / its hours, 8 hours a day where it has none): overtime of
+-- time work (WorkHourT1) at 100 % (SalaryAmt1A) and above it at the shift's overtime factor (Factor2 - 1, SalaryAmt1T), night hours at
+-- the night factors (Factor3 - 1 for WorkHourN1, SalaryAmt1N; Factor4 - 1 for the piece work's WorkHourN2, SalaryAmt2N), the piece
+-- work's overtime above 100 % (SalaryAmt2T; its 100 % its pieces pay). Net pay RemainAmt = income - insurance - union fee - income tax
+-- - advances.
 CREATE PROCEDURE HS_spMaster_Calc(IN SessionID VARCHAR(20), IN BranchID VARCHAR(10), IN DepartID VARCHAR(50), IN PeriodID VARCHAR(10),
     IN EmpID VARCHAR(20), IN UserID VARCHAR(20))
 BEGIN
@@ -180,17 +197,34 @@ BEGIN
         ADD BonusAmt DECIMAL(18,2) NOT NULL DEFAULT 0, ADD InsurAmt DECIMAL(18,2) NOT NULL DEFAULT 0, ADD UnionAmt DECIMAL(18,2) NOT NULL DEFAULT 0,
         ADD AdvanceAmt DECIMAL(18,2) NOT NULL DEFAULT 0, ADD SalaryAmt2 DECIMAL(18,2) NOT NULL DEFAULT 0;
     CALL HT_spItemLines('', '', '', vDate1, vDate2);
-    UPDATE HS_tmpCalc c SET c.SalaryAmt2 = (SELECT IFNULL(ROUND(SUM(l.QtyUM * IFNULL((SELECT x.Price1 FROM HT_tblItem p JOIN HT_tblItemDetail x ON x.MRowID = p.MRowID
-        LEFT JOIN HT_tblItemEmp m ON m.MRowID = p.MRowID AND m.EmpRowID = l.EmpRowID
-        WHERE p.MenuID = 'HTP' AND x.ItemID = l.ItemID AND x.SeriesID = l.SeriesID AND x.StepID = l.StepID
-          AND (m.EmpRowID IS NOT NULL OR NOT EXISTS (SELECT 1 FROM HT_tblItemEmp n WHERE n.MRowID = p.MRowID))
-          AND PeriodID BETWEEN p.PeriodID1 AND IF(p.PeriodID2 = '', PeriodID, p.PeriodID2) ORDER BY m.EmpRowID IS NULL, p.PeriodID1 DESC LIMIT 1), 0)), 0), 0)
+    UPDATE HS_tmpCalc c SET c.SalaryAmt2 = (SELECT IFNULL(ROUND(SUM(l.QtyUM * IFNULL(HT_fnItemPrice(PeriodID, l.EmpRowID, l.ItemID, l.SeriesID, l.StepID), 0)), 0), 0)
         FROM HT_tmpItemLine l WHERE l.EmpRowID = c.EmpRowID);
     DROP TEMPORARY TABLE IF EXISTS HT_tmpItemLine;
+    CALL HT_spTimeLines('', '', '', vDate1, vDate2);
+    DROP TEMPORARY TABLE IF EXISTS HS_tmpHours;
+    CREATE TEMPORARY TABLE HS_tmpHours AS
+    SELECT l.EmpRowID, SUM(IF(l.ShiftHour = 0, 0, l.OffHour2 / l.ShiftHour * l.ShiftWork)) AS OffDay2, SUM(l.WorkHourT1 * l.DayH) AS DayA1,
+           SUM(l.WorkHourT1 * l.DayH * GREATEST(l.Factor2 - 1, 0)) AS DayT1, SUM(l.WorkHourN1 * l.DayH * GREATEST(l.Factor3 - 1, 0)) AS DayN1,
+           SUM(l.WorkHourT2 * l.DayH * GREATEST(l.Factor2 - 1, 0)) AS DayT2, SUM(l.WorkHourN2 * l.DayH * GREATEST(l.Factor4 - 1, 0)) AS DayN2
+      FROM (SELECT t.*, IF(t.ShiftHour > 0 AND t.ShiftWork > 0, t.ShiftWork / t.ShiftHour, 1 / 8) AS DayH, IFNULL(f.Factor2, 0) AS Factor2,
+                   IFNULL(f.Factor3, 0) AS Factor3, IFNULL(f.Factor4, 0) AS Factor4
+              FROM HT_tmpLine t LEFT JOIN HT_tblShiftList f ON f.ShiftID = t.ShiftID) l
+     GROUP BY l.EmpRowID;
+    DROP TEMPORARY TABLE IF EXISTS HT_tmpLine;
+    DROP TEMPORARY TABLE IF EXISTS HT_tmpEmp;
+    ALTER TABLE HS_tmpCalc ADD OffDay2 DECIMAL(18,2) NOT NULL DEFAULT 0, ADD SalaryAmt1O DECIMAL(18,2) NOT NULL DEFAULT 0,
+        ADD SalaryAmt1A DECIMAL(18,2) NOT NULL DEFAULT 0, ADD SalaryAmt1T DECIMAL(18,2) NOT NULL DEFAULT 0, ADD SalaryAmt1N DECIMAL(18,2) NOT NULL DEFAULT 0,
+        ADD SalaryAmt2T DECIMAL(18,2) NOT NULL DEFAULT 0, ADD SalaryAmt2N DECIMAL(18,2) NOT NULL DEFAULT 0;
+    UPDATE HS_tmpCalc c JOIN HS_tmpHours h ON h.EmpRowID = c.EmpRowID
+       SET c.OffDay2 = ROUND(h.OffDay2, 2), c.SalaryAmt1A = ROUND(c.SalaryBasic * h.DayA1 / c.DayStd, 0),
+           c.SalaryAmt1T = ROUND(c.SalaryBasic * h.DayT1 / c.DayStd, 0), c.SalaryAmt1N = ROUND(c.SalaryBasic * h.DayN1 / c.DayStd, 0),
+           c.SalaryAmt2T = ROUND(c.SalaryBasic * h.DayT2 / c.DayStd, 0), c.SalaryAmt2N = ROUND(c.SalaryBasic * h.DayN2 / c.DayStd, 0);
+    DROP TEMPORARY TABLE IF EXISTS HS_tmpHours;
     UPDATE HS_tmpCalc c SET c.WorkDayO = IF(c.DaysIn >= vDays, c.DayStd, ROUND(c.DayStd * GREATEST(c.DaysIn, 0) / vDays, 1));
     UPDATE HS_tmpCalc c
       LEFT JOIN HI_tblSetup h ON TRUE
-       SET c.SalaryAmt1 = ROUND(c.SalaryBasic * c.WorkDayO / c.DayStd, 0), c.BonusAmt = ROUND(c.SalaryBonus * c.WorkDayO / c.DayStd, 0),
+       SET c.SalaryAmt1 = ROUND(c.SalaryBasic * c.WorkDayO / c.DayStd, 0),
+           c.SalaryAmt1O = ROUND(c.SalaryBasic * LEAST(c.OffDay2, c.WorkDayO) / c.DayStd, 0), c.BonusAmt = ROUND(c.SalaryBonus * c.WorkDayO / c.DayStd, 0),
            c.InsurAmt = ROUND(IF(c.IsSI, LEAST(c.SalaryInsur, IFNULL(NULLIF(h.SalaryMaxSI, 0), c.SalaryInsur)) * IFNULL(h.PercentSI1, 0) / 100, 0)
                             + IF(c.IsHI, LEAST(c.SalaryInsur, IFNULL(NULLIF(h.SalaryMaxHI, 0), c.SalaryInsur)) * IFNULL(h.PercentHI1, 0) / 100, 0)
                             + IF(c.IsJL, LEAST(c.SalaryInsur, IFNULL(NULLIF(h.SalaryMaxJL, 0), c.SalaryInsur)) * IFNULL(h.PercentJL1, 0) / 100, 0), 0),
@@ -200,13 +234,18 @@ BEGIN
                         + (SELECT IFNULL(SUM(d.PayAmt), 0) FROM HS_tblLoanDetail d JOIN HS_tblLoan l ON l.MRowID = d.MRowID
                             WHERE d.SessionID = '' AND d.EmpRowID = c.EmpRowID AND l.PeriodID = PeriodID);
     DELETE s FROM HS_tblSalary s WHERE s.PeriodID = PeriodID AND s.Allowance = 0 AND s.EmpRowID IN (SELECT c.EmpRowID FROM HS_tmpCalc c);
-    INSERT INTO HS_tblSalary (PeriodID, EmpRowID, SalaryBasic, SalaryInsur, SalaryBonus, WorkDayO, SalaryAmt1, SalaryAmt2, SalaryAmt, BonusAmt, InsurAmt,
-                              UnionAmt, AdvanceAmt)
-    SELECT PeriodID, c.EmpRowID, c.SalaryBasic, c.SalaryInsur, c.SalaryBonus, c.WorkDayO, c.SalaryAmt1, c.SalaryAmt2, c.SalaryAmt1 + c.SalaryAmt2, c.BonusAmt,
-           c.InsurAmt, c.UnionAmt, c.AdvanceAmt
+    INSERT INTO HS_tblSalary (PeriodID, EmpRowID, SalaryBasic, SalaryInsur, SalaryBonus, WorkDayO, OffDay2, SalaryAmt1O, SalaryAmt1S, SalaryAmt1A, SalaryAmt1T,
+                              SalaryAmt1N, SalaryAmt1, SalaryAmt2S, SalaryAmt2T, SalaryAmt2N, SalaryAmt2, SalaryAmt, BonusAmt, InsurAmt, UnionAmt, AdvanceAmt)
+    SELECT PeriodID, c.EmpRowID, c.SalaryBasic, c.SalaryInsur, c.SalaryBonus, c.WorkDayO, c.OffDay2, c.SalaryAmt1O, c.SalaryAmt1 - c.SalaryAmt1O, c.SalaryAmt1A,
+           c.SalaryAmt1T, c.SalaryAmt1N, c.SalaryAmt1 + c.SalaryAmt1A + c.SalaryAmt1T + c.SalaryAmt1N, c.SalaryAmt2, c.SalaryAmt2T, c.SalaryAmt2N,
+           c.SalaryAmt2 + c.SalaryAmt2T + c.SalaryAmt2N, c.SalaryAmt1 + c.SalaryAmt1A + c.SalaryAmt1T + c.SalaryAmt1N + c.SalaryAmt2 + c.SalaryAmt2T + c.SalaryAmt2N,
+           c.BonusAmt, c.InsurAmt, c.UnionAmt, c.AdvanceAmt
       FROM HS_tmpCalc c
     ON DUPLICATE KEY UPDATE SalaryBasic = VALUES(SalaryBasic), SalaryInsur = VALUES(SalaryInsur), SalaryBonus = VALUES(SalaryBonus),
-        WorkDayO = VALUES(WorkDayO), WorkDayB = 0, OffDay2 = 0, SalaryAmt1 = VALUES(SalaryAmt1), SalaryAmt2 = VALUES(SalaryAmt2), SalaryAmt = VALUES(SalaryAmt),
+        WorkDayO = VALUES(WorkDayO), WorkDayB = 0, OffDay2 = VALUES(OffDay2), SalaryAmt1O = VALUES(SalaryAmt1O), SalaryAmt1S = VALUES(SalaryAmt1S),
+        SalaryAmt1A = VALUES(SalaryAmt1A), SalaryAmt1T = VALUES(SalaryAmt1T), SalaryAmt1N = VALUES(SalaryAmt1N), SalaryAmt1 = VALUES(SalaryAmt1),
+        SalaryAmt2S = VALUES(SalaryAmt2S), SalaryAmt2A = 0, SalaryAmt2T = VALUES(SalaryAmt2T), SalaryAmt2N = VALUES(SalaryAmt2N),
+        SalaryAmt2 = VALUES(SalaryAmt2), SalaryAmt = VALUES(SalaryAmt),
         BonusAmt = VALUES(BonusAmt), InsurAmt = VALUES(InsurAmt), UnionAmt = VALUES(UnionAmt), AdvanceAmt = VALUES(AdvanceAmt);
     UPDATE HS_tblSalary s JOIN HS_tmpCalc c ON c.EmpRowID = s.EmpRowID
       LEFT JOIN HI_tblPITTable t ON t.PITID = c.PITID

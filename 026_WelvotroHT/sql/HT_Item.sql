@@ -585,17 +585,30 @@ BEGIN
      ORDER BY e.EmpID, d.ItemID;
 END //
 
--- The period's pieces that no rate sheet prices.
+-- The rate of a piece of the period for an employee (NULL when none): the latest rate sheet (HTP) in force with its item, series and step,
+-- a sheet whose staff names the employee before one that names no staff, and none whose staff leaves him out. HS's pay run prices by it.
+CREATE FUNCTION HT_fnItemPrice(pPeriodID VARCHAR(10), pEmpRowID VARCHAR(20), pItemID VARCHAR(50), pSeriesID VARCHAR(50), pStepID VARCHAR(50))
+    RETURNS DECIMAL(18,4) READS SQL DATA
+BEGIN
+    RETURN (SELECT x.Price1 FROM HT_tblItem p JOIN HT_tblItemDetail x ON x.MRowID = p.MRowID
+              LEFT JOIN HT_tblItemEmp m ON m.MRowID = p.MRowID AND m.EmpRowID = pEmpRowID
+             WHERE p.MenuID = 'HTP' AND x.ItemID = pItemID AND x.SeriesID = pSeriesID AND x.StepID = pStepID
+               AND (m.EmpRowID IS NOT NULL OR NOT EXISTS (SELECT 1 FROM HT_tblItemEmp n WHERE n.MRowID = p.MRowID))
+               AND pPeriodID BETWEEN p.PeriodID1 AND IF(p.PeriodID2 = '', pPeriodID, p.PeriodID2)
+             ORDER BY m.EmpRowID IS NULL, p.PeriodID1 DESC LIMIT 1);
+END //
+
+-- The period's pieces (HT_spItemLines, as the pay run reads them) that no rate sheet prices for their employee.
 CREATE PROCEDURE HT_spViewCheck22(IN PeriodID VARCHAR(10))
 BEGIN
-    SELECT DISTINCT d.SeriesID, IFNULL(s.SeriesName1, '') AS SeriesName1, d.ItemID, IFNULL(i.ItemName1, '') AS ItemName1, d.StepID, d.UMID
-      FROM HT_tblItem h JOIN HT_tblItemDetail d ON d.MRowID = h.MRowID LEFT JOIN CL_tblItemSeries s ON s.SeriesID = d.SeriesID
-      LEFT JOIN CL_tblItemList i ON i.ItemID = d.ItemID
-     WHERE h.PeriodID = PeriodID AND h.MenuID <> 'HTP'
-       AND NOT EXISTS (SELECT 1 FROM HT_tblItem p JOIN HT_tblItemDetail x ON x.MRowID = p.MRowID
-                        WHERE p.MenuID = 'HTP' AND x.ItemID = d.ItemID AND x.SeriesID = d.SeriesID AND x.StepID = d.StepID
-                          AND PeriodID BETWEEN p.PeriodID1 AND IF(p.PeriodID2 = '', PeriodID, p.PeriodID2))
-     ORDER BY d.SeriesID, d.ItemID;
+    DECLARE vDate1, vDate2 DATE DEFAULT CURDATE();
+    SELECT p.Date1, p.Date2 INTO vDate1, vDate2 FROM AD_tblPeriodList p WHERE p.PeriodID = PeriodID;
+    CALL HT_spItemLines('', '', '', vDate1, vDate2);
+    SELECT DISTINCT l.EmpID, l.EmpName, l.SeriesID, l.SeriesName1, l.ItemID, l.ItemName1, l.StepID, l.UMID
+      FROM HT_tmpItemLine l
+     WHERE HT_fnItemPrice(PeriodID, l.EmpRowID, l.ItemID, l.SeriesID, l.StepID) IS NULL
+     ORDER BY l.EmpID, l.SeriesID, l.ItemID;
+    DROP TEMPORARY TABLE IF EXISTS HT_tmpItemLine;
 END //
 
 DELIMITER ;

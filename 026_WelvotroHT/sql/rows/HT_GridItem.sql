@@ -201,9 +201,11 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('HT92', 'ItemName1', 'ItemName1', N'Tên hàng', 170, 4, 0, '', 9, 0, 0, 1),
 ('HT92', 'UMID', 'UMID', N'ĐVT', 60, 4, 0, '', 10, 0, 0, 1),
 ('HT92', 'QtyUM', 'QtyUM', N'Số lượng', 80, 2, 0, 'n2', 11, 1, 0, 1),
-('HTBC', 'SeriesID', 'SeriesID', N'Dòng hàng', 120, 4, 0, '', 1, 0, 0, 1),
-('HTBC', 'SeriesName1', 'SeriesName1', N'Tên dòng hàng', 150, 4, 0, '', 2, 0, 0, 1),
-('HTBC', 'ItemID', 'ItemID', N'Mặt hàng', 120, 4, 0, '', 3, 0, 0, 1),
-('HTBC', 'ItemName1', 'ItemName1', N'Tên hàng', 170, 4, 0, '', 4, 0, 0, 1),
-('HTBC', 'StepID', 'StepID', N'Công đoạn', 120, 4, 0, '', 5, 0, 0, 1),
-('HTBC', 'UMID', 'UMID', N'ĐVT', 60, 4, 0, '', 6, 0, 0, 1);
+('HTBC', 'EmpID', 'EmpID', N'Mã NV', 90, 4, 0, '', 1, 0, 0, 1),
+('HTBC', 'EmpName', 'EmpName', N'Họ tên', 170, 4, 0, '', 2, 0, 0, 1),
+('HTBC', 'SeriesID', 'SeriesID', N'Dòng hàng', 120, 4, 0, '', 3, 0, 0, 1),
+('HTBC', 'SeriesName1', 'SeriesName1', N'Tên dòng hàng', 150, 4, 0, '', 4, 0, 0, 1),
+('HTBC', 'ItemID', 'ItemID', N'Mặt hàng', 120, 4, 0, '', 5, 0, 0, 1),
+('HTBC', 'ItemName1', 'ItemName1', N'Tên hàng', 170, 4, 0, '', 6, 0, 0, 1),
+('HTBC', 'StepID', 'StepID', N'Công đoạn', 120, 4, 0, '', 7, 0, 0, 1),
+('HTBC', 'UMID', 'UMID', N'ĐVT', 60, 4, 0, '', 8, 0, 0, 1);
