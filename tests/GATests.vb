@@ -53,6 +53,31 @@ Public Class GATests
         Assert.Equal({1050D, 0D, 0D, 1050D, 2100D, 0D}, {"BaseCrdA", "BaseDebA", "BaseDebB", "BaseCrdB", "BaseCrdC", "BaseDebC"}.Select(Function(c) CDec(grid.GetRowCellValue(0, c))).ToArray())
     End Sub
 
+    ' Two of the three accounts picked in the trial balance's account list: their rows alone.
+    <Fact>
+    Public Sub Trial_WithTwoOfThreeAccountsPicked_ListsThoseTwo()
+        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('TGA1', 'Tiền GA', 3), ('TGA2', 'Chi phí GA', 7), ('TGA3', 'Chi phí khác GA', 7)")
+        ClearRecent()
+        Entry("TGA-AC3", 0)
+        Exec("UPDATE GA_tblEntryDetail SET AccountID = 'TGA3' WHERE RowID = 'TGA-AC3C'")
+        Dim screen = Session.Open("GA11")
+        Session.Find(Of AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date1 = Today
+        Session.Find(Of AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date2 = Today
+        Dim picker = Session.Find(Of AP_PrintListed)(screen, "AP_AcctListed1")
+        Dim box = Session.Find(Of DevExpress.XtraEditors.ButtonEdit)(picker, "txtID")
+        OnDialog(Of AP_frmPrintListed)(Sub(f)
+                                         Session.Find(Of JS_FindBar)(f, "JS_FindBar1").Find()
+                                         Dim list = Session.Find(Of JS_GridView)(f, "dgvList")
+                                         For i = 0 To list.RowCount - 1
+                                             If {"TGA1", "TGA3"}.Contains(CStr(list.GetRowCellValue(i, "PrintID"))) Then list.CheckSelection.SelectRow(i, True)
+                                         Next
+                                         Session.Press(f, "btnSave")
+                                     End Sub, Sub() box.PerformClick(box.Properties.Buttons(0)))
+        Assert.Equal("<Listed>", picker.Text)
+        Session.Press(screen, "btnGrid")
+        Assert.Equal({"TGA1 0 1050", "TGA3 50 0"}, Cells(Session.Find(Of GridView)(screen, "dgbGrid"), "AccountID", "BaseDebB", "BaseCrdB"))
+    End Sub
+
     <Fact>
     Public Sub VoucherPrint_WritesThePickedEntrysLinesAndOnlyTheOffsetsAsked()
         Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('TGA1', 'Tiền GA', 3), ('TGA2', 'Chi phí GA', 7)")
@@ -97,6 +122,20 @@ Public Class GATests
         Session.Find(Of AP_Option2)(screen, "AP_Option21").Value = 2
         Session.Press(screen, "btnGrid")
         Assert.Equal({"TGA2 TGA1 600", "TGA2 TGA3 400", "TGA2 TGA1 50"}, Enumerable.Range(0, grid.RowCount).Select(Function(i) grid.GetRowCellValue(i, "DebAcctID") & " " & grid.GetRowCellValue(i, "CrdAcctID") & " " & CDec(grid.GetRowCellValue(i, "BaseAmt")).ToString("0")).ToArray())
+    End Sub
+    ' One transaction kind picked in the journal: that kind's lines alone.
+    <Fact>
+    Public Sub Journal_WithOneTransactionKindPicked_ListsOnlyThatKind()
+        ClearRecent()
+        Entry("TGA-JK1", 0)
+        Entry("TGA-JK2", 0)
+        Exec("UPDATE GA_tblEntry SET TransID = 'CP' WHERE MRowID = 'TGA-JK2'")
+        Dim screen = Session.Open("GA15")
+        Session.Find(Of AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date1 = Today
+        Session.Find(Of AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date2 = Today
+        Session.Find(Of AP_PrintListed)(screen, "AP_TransListed").Text = "CP"
+        Session.Press(screen, "btnGrid")
+        Assert.Equal({"CP TGA-JK2"}, Cells(Session.Find(Of GridView)(screen, "dgbGrid"), "TransID", "MRowID").Distinct().ToArray())
     End Sub
     <Fact>
     Public Sub Closing_OpensAndClosesThePeriodsExpensesInto911()
@@ -460,6 +499,35 @@ Public Class GATests
             Dim lines = .ReturnDataTable.Rows.Cast(Of DataRow).Select(Function(r) r!AccountID & " " & r!DebtObjID & " " & CDec(r!Debit).ToString("0") & " " & CDec(r!Credit).ToString("0")).ToArray()
             Assert.Equal({"642 TGAD1 1000 0", "642 TGAD2 2000 0", "334  0 3000", "334  240 0", si & "  0 240"}, lines)
         End With
+    End Sub
+
+    ' The payroll import on a GJ voucher, run twice with "Xóa phiếu hạch toán lương cũ" ticked: the second replaces the first voucher.
+    <Fact>
+    Public Sub PayrollImport_RunTwiceWithTheDeleteBoxTicked_LeavesOneSetOfEntries()
+        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('642', 'Chi phí quản lý', 7), ('334', 'Phải trả người lao động', 3)")
+        JS_dtAcct = Nothing
+        Exec("DELETE FROM HS_tblSalary WHERE EmpRowID = 'TGAE3'")
+        Exec("DELETE FROM HR_tblEmpJob WHERE EmpRowID = 'TGAE3'")
+        Exec("INSERT INTO HS_tblSalary (PeriodID, EmpRowID, SalaryAmt) VALUES ('2030/11', 'TGAE3', 700)")
+        Exec("INSERT INTO HR_tblEmpJob (RowID, EmpRowID, BranchID, DepartID, Date1) VALUES ('TGAJ3', 'TGAE3', '" & JS_BranchID & "', 'TGAD3', '2030-01-01')")
+        For Each t In {"GA_tblEntryDetail", "GA_tblEntry"}
+            Exec("DELETE FROM " & t & " WHERE MRowID IN (SELECT e.MRowID FROM (SELECT MRowID FROM GA_tblEntry WHERE SysID = 'HRM2030/11') e)")
+        Next
+        For run = 1 To 2
+            Dim screen = Session.Open("GJ")
+            Session.Press(screen, "btnAdd")
+            Session.Enter(screen, "txtMemo1", "Lương tháng 11")
+            Dim hrm = CType(screen.GetType().GetProperty("btnHRM", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(screen), Control)
+            OnDialog(Of GA.GA_frmEntryHRM)(Sub(f)
+                                               Session.Find(Of JS_Combo)(f, "cmbPeriodID").Text = "2030/11"
+                                               Session.Find(Of JS_CheckBox)(f, "chkIsSalary").Checked = True
+                                               Session.Find(Of JS_CheckBox)(f, "chkIsDel").Checked = True
+                                               Session.Press(f, "btnPrint")
+                                           End Sub, Sub() GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(hrm, {EventArgs.Empty}))
+            Save(screen)
+        Next
+        Assert.Equal({"1 642 700"}, Rows("SELECT CONCAT(COUNT(DISTINCT e.MRowID), ' ', MAX(d.AccountID), ' ', CAST(SUM(d.Debit) AS SIGNED)) FROM GA_tblEntry e " &
+                                         "JOIN GA_tblEntryDetail d ON d.MRowID = e.MRowID WHERE e.SysID = 'HRM2030/11'"))
     End Sub
 
     ' A sale on credit of which 600 is collected, a fixed asset bought for 300: by the indirect method, with each cash line's flow line

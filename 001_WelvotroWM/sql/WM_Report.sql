@@ -5,9 +5,14 @@
 DELIMITER //
 
 -- Whether a value passes a picker's filter: '' or '%' takes all, '<Listed>' the codes picked under SessionID for the list, else LIKE.
+-- The branch picker (ADB), sent by the session only, takes every branch when none is picked there.
 CREATE FUNCTION WM_fnIn(pSessionID VARCHAR(50), pListID VARCHAR(20), pValue VARCHAR(50), pFilter VARCHAR(50)) RETURNS BOOLEAN
     READS SQL DATA
 BEGIN
+    IF pListID = 'ADB' THEN
+        RETURN NOT EXISTS (SELECT 1 FROM CZ_tblPrintListed p WHERE p.SessionID = pSessionID AND p.ListID = 'ADB' AND p.PrintID NOT IN ('', '%', '<Listed>'))
+            OR EXISTS (SELECT 1 FROM CZ_tblPrintListed p WHERE p.SessionID = pSessionID AND p.ListID = 'ADB' AND p.PrintID = pValue);
+    END IF;
     IF IFNULL(pFilter, '') IN ('', '%') THEN RETURN TRUE; END IF;
     IF pFilter = '<Listed>' THEN
         RETURN EXISTS (SELECT 1 FROM CZ_tblPrintListed p WHERE p.SessionID = pSessionID AND p.ListID = pListID AND p.PrintID = pValue);
@@ -15,8 +20,9 @@ BEGIN
     RETURN IFNULL(pValue, '') LIKE pFilter;
 END //
 
--- Every norm line of the customers that pass ObjectID into the session table WM_tmpNorm: Kind O an order's, I an invoice's
--- (ST: a return's, quantities and amounts negative), with the document, its order, the product it is for and the material.
+-- Every norm line of the customers that pass ObjectID, of the branches picked, into the session table WM_tmpNorm: Kind O an
+-- order's, I an invoice's (ST: a return's, quantities and amounts negative), with the document, its order, the product it is for and
+-- the material.
 CREATE PROCEDURE WM_spReport_Lines(IN SessionID VARCHAR(20), IN ObjectID VARCHAR(50))
 BEGIN
     DROP TEMPORARY TABLE IF EXISTS WM_tmpNorm;
@@ -25,14 +31,14 @@ BEGIN
            o.ObjectID, o.StaffID, o.MRowID AS SOMRowID, o.OrderID AS SOID, IFNULL(d.ItemID, n.Remark1) AS ProductID,
            IFNULL(d.StoreID, '') AS StoreID, n.ItemID, n.QtyUM1, n.CostUM1, n.CostAmt
       FROM WM_tblNormSO n JOIN SM_tblOrder o ON o.MRowID = n.SOMRowID LEFT JOIN SM_tblOrderItem d ON d.RowID = n.SODRowID
-     WHERE WM_fnIn(SessionID, 'CLO', o.ObjectID, ObjectID)
+     WHERE WM_fnIn(SessionID, 'CLO', o.ObjectID, ObjectID) AND WM_fnIn(SessionID, 'ADB', o.BranchID, '')
     UNION ALL
     SELECT 'I', e.TransID, e.MRowID, e.DocumentID, e.DocumentDate, e.BranchID, e.ObjectID, IFNULL(s.StaffID, ''), n.SOMRowID,
            IFNULL(o.OrderID, ''), IFNULL(d.ItemID, n.Remark1), IFNULL(d.StoreID, ''), n.ItemID,
            IF(e.TransID = 'ST', -1, 1) * n.QtyUM1, n.CostUM1, IF(e.TransID = 'ST', -1, 1) * n.CostAmt
       FROM WM_tblNormSI n JOIN GA_tblEntry e ON e.MRowID = n.SIMRowID LEFT JOIN SM_tblDelivery s ON s.MRowID = e.MRowID
       LEFT JOIN SM_tblOrder o ON o.MRowID = n.SOMRowID LEFT JOIN SM_tblOrderItem d ON d.RowID = n.SODRowID
-     WHERE WM_fnIn(SessionID, 'CLO', e.ObjectID, ObjectID);
+     WHERE WM_fnIn(SessionID, 'CLO', e.ObjectID, ObjectID) AND WM_fnIn(SessionID, 'ADB', e.BranchID, '');
 END //
 
 -- Writes the session table WM_tmpOut as z<OutputName>_WM_tmp<Name>1 and 2; returns its rows for the grid.
@@ -178,6 +184,7 @@ BEGIN
              WHERE e.TransID IN ('SI', 'ST') AND (Date1 IS NULL OR e.DocumentDate >= Date1) AND (Date2 IS NULL OR e.DocumentDate <= Date2)
                AND WM_fnIn(SessionID, 'CLO', e.ObjectID, ObjectID) AND WM_fnIn(SessionID, 'CLOE', IFNULL(s.StaffID, ''), StaffID)
                AND WM_fnIn(SessionID, 'CLIG', IFNULL(c.ItemGrpID, ''), ItemGrpID) AND WM_fnIn(SessionID, 'CLI', d.ItemID, ProductID)
+               AND WM_fnIn(SessionID, 'ADB', e.BranchID, '')
              GROUP BY e.MRowID, e.BranchID, IFNULL(s.StaffID, ''), d.ItemID) x
      GROUP BY IF(IsBranch, x.BranchID, ''), x.StaffID, x.ProductID
      ORDER BY 1, 2, 4;

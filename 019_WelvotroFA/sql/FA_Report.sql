@@ -130,7 +130,8 @@ BEGIN
     CALL FA_pOutput(OutputName, 'FA_tmpCardLedger2', IsReturn);
 END //
 
--- The assets whose depreciation is paused in PeriodID.
+-- The assets whose depreciation is paused in PeriodID; with a data kind (iData) or a branch picked (ADB), those that have a voucher
+-- line there.
 CREATE PROCEDURE FA_rptPausing(IN SessionID VARCHAR(20), IN PeriodID VARCHAR(10), IN AccountID VARCHAR(50), IN AssetID VARCHAR(50),
     IN iData TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN UserID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
@@ -141,6 +142,10 @@ BEGIN
      WHERE p.PeriodID1 <= PeriodID AND p.PeriodID2 >= PeriodID
        AND FA_fnIn(SessionID, 'CLA', a.FaAcctID, AccountID)
        AND FA_fnIn(SessionID, 'FL', a.AssetID, AssetID)
+       AND ((IFNULL(iData, 0) = 0 AND FA_fnIn(SessionID, 'ADB', NULL, ''))
+            OR EXISTS (SELECT 1 FROM FA_tblEntryDetail d JOIN GA_tblEntry e ON e.MRowID = d.MRowID
+                        WHERE d.CardID = a.CardID AND d.SessionID = '' AND (IFNULL(iData, 0) = 0 OR e.iData = iData)
+                          AND FA_fnIn(SessionID, 'ADB', e.BranchID, '')))
      ORDER BY a.AssetID, p.PeriodID1;
     CALL FA_pOutput(OutputName, 'FA_tmpPausing2', IsReturn);
 END //

@@ -6,7 +6,8 @@ DELIMITER //
 -- The payroll of PeriodID (HS_tblSalary) of the employees whose job at the period's end is in BranchID, by department (DepartID, the
 -- expense line's object): IsSalary the salary, IsAllowance the allowances, IsKPI the bonuses, each on the expense 642 against the
 -- payable 334; IsInsurance, IsUnion and IsPIT what is withheld from the payable 334 for the insurance, union fund and income tax
--- (accounts of HS_tblSetup, else 3383, 3382 and 3335). IsDel: the screen replaces its lines with these in any case.
+-- (accounts of HS_tblSetup, else 3383, 3382 and 3335). IsDel deletes the payroll entries made before for the period and branch (the
+-- vouchers that HRMLoad tagged SysID 'HRM' and the period); the screen replaces its lines with these in any case.
 CREATE PROCEDURE GA_spEntryDetail_HRM(IN SessionID VARCHAR(20), IN BranchID VARCHAR(10), IN PeriodID VARCHAR(10), IN IsSalary BOOLEAN,
     IN IsAllowance BOOLEAN, IN IsKPI BOOLEAN, IN IsInsurance BOOLEAN, IN IsUnion BOOLEAN, IN IsPIT BOOLEAN, IN IsDel BOOLEAN)
 BEGIN
@@ -14,6 +15,13 @@ BEGIN
     DECLARE vDate2 DATE DEFAULT (SELECT p.Date2 FROM AD_tblPeriodList p WHERE p.PeriodID = PeriodID);
     SELECT IFNULL(MAX(NULLIF(s.SIAcctID, '')), '3383'), IFNULL(MAX(NULLIF(s.UFAcctID, '')), '3382'), IFNULL(MAX(NULLIF(s.PITAcctID, '')), '3335')
       INTO vSI, vUF, vPIT FROM HS_tblSetup s;
+    IF IsDel THEN
+        DELETE d FROM GA_tblEntryDetail d JOIN GA_tblEntry e ON e.MRowID = d.MRowID
+         WHERE e.SysID = CONCAT('HRM', PeriodID) AND (IFNULL(BranchID, '') = '' OR e.BranchID = BranchID);
+        DELETE v FROM GA_tblEntryDev v JOIN GA_tblEntry e ON e.MRowID = v.MRowID
+         WHERE e.SysID = CONCAT('HRM', PeriodID) AND (IFNULL(BranchID, '') = '' OR e.BranchID = BranchID);
+        DELETE e FROM GA_tblEntry e WHERE e.SysID = CONCAT('HRM', PeriodID) AND (IFNULL(BranchID, '') = '' OR e.BranchID = BranchID);
+    END IF;
     DROP TEMPORARY TABLE IF EXISTS GA_tmpHRM;
     CREATE TEMPORARY TABLE GA_tmpHRM AS
     SELECT x.DepartID, SUM(x.SalaryAmt) AS SalaryAmt, SUM(x.Allowance) AS Allowance, SUM(x.BonusAmt) AS BonusAmt, SUM(x.InsurAmt) AS InsurAmt,

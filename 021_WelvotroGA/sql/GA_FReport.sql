@@ -25,15 +25,15 @@ CREATE TABLE GA_tblFReportItem (
 DELIMITER //
 
 -- The amounts of the form's lines: Amount1 at (or, IsPeriod, for the period ending at) Date1, Amount2 at Date2 (for the period
--- from Date0); into GA_tmpOut in the order of the form.
-CREATE PROCEDURE GA_spFReport_Calc(IN FormID VARCHAR(10), IN IsPeriod BOOLEAN, IN Date0 DATE, IN Date1 DATE, IN Date2 DATE,
+-- from Date0), from the lines of the branches picked under SessionID (ADB); into GA_tmpOut in the order of the form.
+CREATE PROCEDURE GA_spFReport_Calc(IN SessionID VARCHAR(20), IN FormID VARCHAR(10), IN IsPeriod BOOLEAN, IN Date0 DATE, IN Date1 DATE, IN Date2 DATE,
     IN iData TINYINT)
 BEGIN
-    CALL GA_spFReport_CalcBy(FormID, IsPeriod, Date0, Date1, Date2, iData, FALSE);
+    CALL GA_spFReport_CalcBy(SessionID, FormID, IsPeriod, Date0, Date1, Date2, iData, FALSE);
 END //
 
 -- CFAuto: each cash line's cash-flow line worked out from its offset account (GA_fnFReportCF), not the one entered on it.
-CREATE PROCEDURE GA_spFReport_CalcBy(IN FormID VARCHAR(10), IN IsPeriod BOOLEAN, IN Date0 DATE, IN Date1 DATE, IN Date2 DATE,
+CREATE PROCEDURE GA_spFReport_CalcBy(IN SessionID VARCHAR(20), IN FormID VARCHAR(10), IN IsPeriod BOOLEAN, IN Date0 DATE, IN Date1 DATE, IN Date2 DATE,
     IN iData TINYINT, IN CFAuto BOOLEAN)
 BEGIN
     DECLARE i INT DEFAULT 0;
@@ -45,7 +45,7 @@ BEGIN
            SUM(IF(e.DocumentDate <= Date1 AND (NOT IsPeriod OR e.DocumentDate > DATE_SUB(Date1, INTERVAL DATEDIFF(Date2, Date0) + 1 DAY)), d.Debit - d.Credit, 0)) AS Bal1,
            SUM(IF(NOT IsPeriod OR e.DocumentDate >= Date0, d.Debit - d.Credit, 0)) AS Bal2
       FROM GA_tblEntry e JOIN GA_tblEntryDetail d ON d.MRowID = e.MRowID AND d.SessionID = ''
-     WHERE e.DocumentDate <= Date2 AND (IFNULL(iData, 0) = 0 OR e.iData = iData)
+     WHERE e.DocumentDate <= Date2 AND (IFNULL(iData, 0) = 0 OR e.iData = iData) AND GA_fnIn(SessionID, 'ADB', e.BranchID, '')
        AND (NOT IsPeriod OR NOT EXISTS (SELECT 1 FROM GA_tblEntryDetail c WHERE c.MRowID = e.MRowID AND c.SessionID = '' AND c.AccountID LIKE '911%'))
      GROUP BY d.AccountID, d.DebtObjID, 3;
     DROP TEMPORARY TABLE IF EXISTS GA_tmpFLine;
@@ -99,7 +99,7 @@ END //
 CREATE PROCEDURE GA_rptFReportBS(IN SessionID VARCHAR(20), IN PeriodID VARCHAR(10), IN Date1 DATE, IN Date2 DATE, IN iData TINYINT,
     IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN iReport TINYINT, IN OutputName VARCHAR(100))
 BEGIN
-    CALL GA_spFReport_Calc(IF(iReport = 2, 'BS15', 'BS20'), FALSE, Date1, Date1, Date2, iData);
+    CALL GA_spFReport_Calc(SessionID, IF(iReport = 2, 'BS15', 'BS20'), FALSE, Date1, Date1, Date2, iData);
     SET @GA_sql = CONCAT('CREATE OR REPLACE TABLE `z', REPLACE(CONCAT(IFNULL(OutputName, ''), '_GA_tmpFReportBS'), '`', '``'),
         '` AS SELECT o.* FROM GA_tmpOut o');
     PREPARE GA_stmt FROM @GA_sql; EXECUTE GA_stmt; DEALLOCATE PREPARE GA_stmt;
@@ -111,7 +111,7 @@ END //
 CREATE PROCEDURE GA_rptFReportPL(IN SessionID VARCHAR(20), IN PeriodID VARCHAR(10), IN Date1 DATE, IN Date2 DATE, IN iData TINYINT,
     IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN iReport TINYINT, IN OutputName VARCHAR(100))
 BEGIN
-    CALL GA_spFReport_Calc(IF(iReport = 2, 'PL15', 'PL20'), TRUE, Date1, DATE_SUB(Date1, INTERVAL 1 DAY), Date2, iData);
+    CALL GA_spFReport_Calc(SessionID, IF(iReport = 2, 'PL15', 'PL20'), TRUE, Date1, DATE_SUB(Date1, INTERVAL 1 DAY), Date2, iData);
     CALL GA_spFReport_Keep(OutputName, 'PL');
     CALL GA_spReport_Output(OutputName, 'FReportPL', IsReturn);
 END //
@@ -122,7 +122,7 @@ END //
 CREATE PROCEDURE GA_rptFReportCF(IN SessionID VARCHAR(20), IN PeriodID VARCHAR(10), IN Date1 DATE, IN Date2 DATE, IN iData TINYINT,
     IN iMethod TINYINT, IN iSource TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    CALL GA_spFReport_CalcBy(IF(iMethod = 2, 'CF20I', 'CF20'), TRUE, Date1, DATE_SUB(Date1, INTERVAL 1 DAY), Date2, iData, iSource = 2);
+    CALL GA_spFReport_CalcBy(SessionID, IF(iMethod = 2, 'CF20I', 'CF20'), TRUE, Date1, DATE_SUB(Date1, INTERVAL 1 DAY), Date2, iData, iSource = 2);
     SET @GA_sql = CONCAT('CREATE OR REPLACE TABLE `z', REPLACE(CONCAT(IFNULL(OutputName, ''), '_GA_tmpFReportCF'), '`', '``'),
         '` AS SELECT o.* FROM GA_tmpOut o');
     PREPARE GA_stmt FROM @GA_sql; EXECUTE GA_stmt; DEALLOCATE PREPARE GA_stmt;

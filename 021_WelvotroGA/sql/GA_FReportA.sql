@@ -5,8 +5,8 @@
 -- statement line named 'Form.Code' (the balance sheet at the period's end, the income statement for the period).
 DELIMITER //
 
--- Appends the lines of FormID for each period to GA_tmpFAna (which the caller makes); IsPeriod as in GA_spFReport_Calc.
-CREATE PROCEDURE GA_spFReport_Periods(IN FormID VARCHAR(10), IN IsPeriod BOOLEAN, IN PeriodID1 VARCHAR(10), IN PeriodID2 VARCHAR(10),
+-- Appends the lines of FormID for each period to GA_tmpFAna (which the caller makes); IsPeriod and SessionID as in GA_spFReport_Calc.
+CREATE PROCEDURE GA_spFReport_Periods(IN SessionID VARCHAR(20), IN FormID VARCHAR(10), IN IsPeriod BOOLEAN, IN PeriodID1 VARCHAR(10), IN PeriodID2 VARCHAR(10),
     IN iPeriod TINYINT, IN iData TINYINT)
 BEGIN
     DECLARE vDone BOOLEAN DEFAULT FALSE;
@@ -21,7 +21,7 @@ BEGIN
     l: LOOP
         FETCH cur INTO vPeriod, vDate1, vDate2;
         IF vDone THEN LEAVE l; END IF;
-        CALL GA_spFReport_Calc(FormID, IsPeriod, vDate1, DATE_SUB(vDate1, INTERVAL 1 DAY), vDate2, iData);
+        CALL GA_spFReport_Calc(SessionID, FormID, IsPeriod, vDate1, DATE_SUB(vDate1, INTERVAL 1 DAY), vDate2, iData);
         INSERT INTO GA_tmpFAna (PeriodID, FormID, CodeID, Content1, Content2, IsGroup, iRow, Amount)
         SELECT vPeriod, FormID, o.CodeID, o.Content1, o.Content2, o.IsGroup, o.iRow, o.Amount2 FROM GA_tmpOut o;
     END LOOP;
@@ -57,7 +57,7 @@ CREATE PROCEDURE GA_rptFReportBSA(IN SessionID VARCHAR(20), IN PeriodID1 VARCHAR
 BEGIN
     DECLARE vForm VARCHAR(10) DEFAULT IF(iForm = 2, 'BS15', 'BS20');
     CALL GA_spFReport_AnaStart();
-    CALL GA_spFReport_Periods(vForm, FALSE, PeriodID1, PeriodID2, iPeriod, iData);
+    CALL GA_spFReport_Periods(SessionID, vForm, FALSE, PeriodID1, PeriodID2, iPeriod, iData);
     CALL GA_spFReport_AnaOut(vForm, OutputName, 'FReportABS', IsReturn);
 END //
 
@@ -67,7 +67,7 @@ CREATE PROCEDURE GA_rptFReportPLA(IN SessionID VARCHAR(20), IN PeriodID1 VARCHAR
 BEGIN
     DECLARE vForm VARCHAR(10) DEFAULT IF(iForm = 2, 'PL15', 'PL20');
     CALL GA_spFReport_AnaStart();
-    CALL GA_spFReport_Periods(vForm, TRUE, PeriodID1, PeriodID2, iPeriod, iData);
+    CALL GA_spFReport_Periods(SessionID, vForm, TRUE, PeriodID1, PeriodID2, iPeriod, iData);
     CALL GA_spFReport_AnaOut(vForm, OutputName, 'FReportAPL', IsReturn);
 END //
 
@@ -76,17 +76,17 @@ CREATE PROCEDURE GA_rptFReportCFA(IN SessionID VARCHAR(20), IN PeriodID1 VARCHAR
     IN iPeriod TINYINT, IN iForm TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
     CALL GA_spFReport_AnaStart();
-    CALL GA_spFReport_Periods('CF20', TRUE, PeriodID1, PeriodID2, iPeriod, iData);
+    CALL GA_spFReport_Periods(SessionID, 'CF20', TRUE, PeriodID1, PeriodID2, iPeriod, iData);
     CALL GA_spFReport_AnaOut('CF20', OutputName, 'FReportACF', IsReturn);
 END //
 
 -- The ratios of form RatioForm for each period from the balance sheet and income statement (iForm 2 the forms of Decision 15).
-CREATE PROCEDURE GA_spFReport_Ratios(IN RatioForm VARCHAR(10), IN PeriodID1 VARCHAR(10), IN PeriodID2 VARCHAR(10), IN iData TINYINT,
+CREATE PROCEDURE GA_spFReport_Ratios(IN SessionID VARCHAR(20), IN RatioForm VARCHAR(10), IN PeriodID1 VARCHAR(10), IN PeriodID2 VARCHAR(10), IN iData TINYINT,
     IN iPeriod TINYINT, IN iForm TINYINT, IN OutputName VARCHAR(100), IN Name VARCHAR(50), IN IsReturn BOOLEAN)
 BEGIN
     CALL GA_spFReport_AnaStart();
-    CALL GA_spFReport_Periods(IF(iForm = 2, 'BS15', 'BS20'), FALSE, PeriodID1, PeriodID2, iPeriod, iData);
-    CALL GA_spFReport_Periods(IF(iForm = 2, 'PL15', 'PL20'), TRUE, PeriodID1, PeriodID2, iPeriod, iData);
+    CALL GA_spFReport_Periods(SessionID, IF(iForm = 2, 'BS15', 'BS20'), FALSE, PeriodID1, PeriodID2, iPeriod, iData);
+    CALL GA_spFReport_Periods(SessionID, IF(iForm = 2, 'PL15', 'PL20'), TRUE, PeriodID1, PeriodID2, iPeriod, iData);
     DROP TEMPORARY TABLE IF EXISTS GA_tmpFStmt;
     CREATE TEMPORARY TABLE GA_tmpFStmt AS SELECT a.PeriodID, a.FormID, a.CodeID, a.Amount FROM GA_tmpFAna a;
     DROP TEMPORARY TABLE IF EXISTS GA_tmpFPer;
@@ -107,13 +107,13 @@ END //
 CREATE PROCEDURE GA_rptFReportIX1(IN SessionID VARCHAR(20), IN PeriodID1 VARCHAR(10), IN PeriodID2 VARCHAR(10), IN iData TINYINT,
     IN iPeriod TINYINT, IN iForm TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    CALL GA_spFReport_Ratios('IX1', PeriodID1, PeriodID2, iData, iPeriod, iForm, OutputName, 'FReportIX1', IsReturn);
+    CALL GA_spFReport_Ratios(SessionID, 'IX1', PeriodID1, PeriodID2, iData, iPeriod, iForm, OutputName, 'FReportIX1', IsReturn);
 END //
 
 CREATE PROCEDURE GA_rptFReportIX2(IN SessionID VARCHAR(20), IN PeriodID1 VARCHAR(10), IN PeriodID2 VARCHAR(10), IN iData TINYINT,
     IN iPeriod TINYINT, IN iForm TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    CALL GA_spFReport_Ratios('IX2', PeriodID1, PeriodID2, iData, iPeriod, iForm, OutputName, 'FReportIX2', IsReturn);
+    CALL GA_spFReport_Ratios(SessionID, 'IX2', PeriodID1, PeriodID2, iData, iPeriod, iForm, OutputName, 'FReportIX2', IsReturn);
 END //
 
 DELIMITER ;

@@ -1,13 +1,11 @@
 -- Ledger (GA_rptLedger, GA12): the voucher lines of Date1..Date2 on the accounts asked for, with their offset accounts; fills
--- z<OutputName>_GA_tmpLedger1 and 2. AccountID '<Listed>' takes the accounts picked under SessionID (ListID CLA), '' or '%' all,
--- else the accounts under it; iAccount 2 shows the accounts (and offset accounts) at level 1 (their first 3 digits).
+-- z<OutputName>_GA_tmpLedger1 and 2. AccountID as GA_fnIn reads it (list CLA), the branches picked (ADB); iAccount 2 shows the
+-- accounts (and offset accounts) at level 1 (their first 3 digits).
 DELIMITER //
 
 CREATE PROCEDURE GA_rptLedger(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN AccountID VARCHAR(50), IN iData TINYINT,
     IN iReport TINYINT, IN iAccount TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    DECLARE vAcct VARCHAR(51) DEFAULT IF(IFNULL(AccountID, '') IN ('', '%', '<Listed>'), '%', CONCAT(AccountID, '%'));
-    DECLARE vListed BOOLEAN DEFAULT IFNULL(AccountID, '') = '<Listed>';
     DROP TEMPORARY TABLE IF EXISTS GA_tmpOut;
     CREATE TEMPORARY TABLE GA_tmpOut AS
     SELECT e.MRowID, e.TransID, e.DocumentID, e.DocumentDate, e.Memo1, e.BranchID, IF(iAccount = 2, LEFT(d.AccountID, 3), d.AccountID) AS AccountID,
@@ -22,8 +20,8 @@ BEGIN
       FROM GA_tblEntry e JOIN GA_tblEntryDetail d ON d.MRowID = e.MRowID AND d.SessionID = ''
       LEFT JOIN CL_tblAccountList a ON a.AccountID = IF(iAccount = 2, LEFT(d.AccountID, 3), d.AccountID)
       LEFT JOIN CL_tblObjectList b ON b.ObjectID = IF(d.DebtObjID = '', e.ObjectID, d.DebtObjID)
-     WHERE e.DocumentDate BETWEEN Date1 AND Date2 AND (IFNULL(iData, 0) = 0 OR e.iData = iData) AND d.AccountID LIKE vAcct
-       AND (NOT vListed OR d.AccountID IN (SELECT p.PrintID FROM CZ_tblPrintListed p WHERE p.SessionID = SessionID AND p.ListID = 'CLA'))
+     WHERE e.DocumentDate BETWEEN Date1 AND Date2 AND (IFNULL(iData, 0) = 0 OR e.iData = iData)
+       AND GA_fnIn(SessionID, 'CLA', d.AccountID, AccountID) AND GA_fnIn(SessionID, 'ADB', e.BranchID, '')
      ORDER BY 7, e.DocumentDate, e.DocumentID, d.iRow;
     CALL GA_spReport_Output(OutputName, 'Ledger', IsReturn);
 END //

@@ -1,14 +1,12 @@
 -- The business result by project and job (GA_rptProjPL, GA91): each line of Date1..Date2 on a revenue or income account (5*, 7*:
 -- its net credit is Revenue) or a cost account (6*, 8*: its net debit is Cost), with Profit = Revenue - Cost; the closing entries
--- (any entry with a line on 911) left out. ProjID (JobID) '' or '%' takes all, '<Listed>' those picked under SessionID (ListID CLR,
--- CLJ), else the codes like it (the picker's * as %). Fills z<OutputName>_GA_tmpProjPL1 and 2.
+-- (any entry with a line on 911) left out. ProjID and JobID as GA_fnIn reads them (lists CLR, CLJ); the branches picked (ADB). Fills
+-- z<OutputName>_GA_tmpProjPL1 and 2.
 DELIMITER //
 
 CREATE PROCEDURE GA_rptProjPL(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN ProjID VARCHAR(50), IN JobID VARCHAR(50),
     IN iData TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    DECLARE vProj VARCHAR(50) DEFAULT IFNULL(ProjID, '');
-    DECLARE vJob VARCHAR(50) DEFAULT IFNULL(JobID, '');
     DROP TEMPORARY TABLE IF EXISTS GA_tmpOut;
     CREATE TEMPORARY TABLE GA_tmpOut AS
     SELECT d.ProjID, IFNULL(p.ProjectName1, '') AS ProjName1, d.JobID, IFNULL(j.JobName1, '') AS JobName1,
@@ -23,10 +21,7 @@ BEGIN
      WHERE e.DocumentDate BETWEEN Date1 AND Date2 AND (IFNULL(iData, 0) = 0 OR e.iData = iData)
        AND LEFT(d.AccountID, 1) IN ('5', '6', '7', '8')
        AND NOT EXISTS (SELECT 1 FROM GA_tblEntryDetail c WHERE c.MRowID = e.MRowID AND c.SessionID = '' AND c.AccountID LIKE '911%')
-       AND (vProj IN ('', '%') OR (vProj = '<Listed>' AND d.ProjID IN (SELECT l.PrintID FROM CZ_tblPrintListed l WHERE l.SessionID = SessionID AND l.ListID = 'CLR'))
-            OR (vProj <> '<Listed>' AND d.ProjID LIKE vProj))
-       AND (vJob IN ('', '%') OR (vJob = '<Listed>' AND d.JobID IN (SELECT l.PrintID FROM CZ_tblPrintListed l WHERE l.SessionID = SessionID AND l.ListID = 'CLJ'))
-            OR (vJob <> '<Listed>' AND d.JobID LIKE vJob))
+       AND GA_fnIn(SessionID, 'CLR', d.ProjID, ProjID) AND GA_fnIn(SessionID, 'CLJ', d.JobID, JobID) AND GA_fnIn(SessionID, 'ADB', e.BranchID, '')
      ORDER BY d.ProjID, d.JobID, e.DocumentDate, e.DocumentID, d.iRow;
     CALL GA_spReport_Output(OutputName, 'ProjPL', IsReturn);
 END //

@@ -110,7 +110,6 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('FSTI', 'InvQty', 'InvQty', N'Số lượng', 100, 2, 2, 'n0', 6, 1, 1),
 ('FSTI', 'Remark', 'Remark', N'Ghi chú', 220, 4, 0, '', 7, 0, 0),
 ('FD', 'PeriodID', 'PeriodID', N'Kỳ', 90, 4, 6, '', 1, 0, 1),
-('FD', 'PreName', 'PreName', N'Khoản chi phí', 220, 4, 0, '', 2, 0, 0),
 ('FD', 'PreAmt', 'PreAmt', N'Số tiền', 100, 2, 2, 'n0', 3, 1, 1),
 ('FD', 'PreLife', 'PreLife', N'Số kỳ', 100, 2, 2, 'n0', 4, 1, 1),
 ('FD', 'AlloAcctID', 'AlloAcctID', N'TK phân bổ', 90, 4, 6, '', 5, 0, 1),
