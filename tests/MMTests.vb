@@ -416,6 +416,31 @@ Public Class MMTests
         Assert.Equal(expected, CDec(rows.GetRowCellValue(row, field)).ToString("0.##"))
     End Sub
 
+    ' MM43 with two materials picked in its list: the issue's lines of both.
+    <Fact>
+    Public Sub MaterialIssued_WithTwoMaterialsPickedShowsBoth()
+        OrderReceived()
+        Exec("REPLACE INTO CL_tblItemList (ItemID, ItemName1, UMID, UMID1, Factor, Factor1, iItem) VALUES ('T38N', 'Chỉ thử', 'CAI', 'CAI', 1, 1, 2)")
+        Exec("INSERT INTO IM_tblEntryItem (RowID, MRowID, MOMRowID, ItemID, QtyUM1, IsInput) VALUES ('T38I11N', 'T38E11', 'T38O11', 'T38N', 7, 0)")
+        JS_dtItem = Nothing
+        Dim screen = Session.Open("MM43")
+        Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date1 = Today
+        Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date2 = Today
+        Dim box = Session.Find(Of DevExpress.XtraEditors.ButtonEdit)(Session.Find(Of Control)(screen, "AP_MItemList"), "txtID")
+        OnDialog(Of Welvotro.AP.AP_frmPrintListed)(Sub() box.PerformClick(box.Properties.Buttons(0)),
+                                                   Sub(f)
+                                                       Session.Find(Of JS_FindBar)(f, "JS_FindBar1").Find()
+                                                       Dim list = Session.Find(Of JS_GridView)(f, "dgvList")
+                                                       For i = 0 To list.RowCount - 1
+                                                           If {Material, "T38N"}.Contains(CStr(list.GetRowCellValue(i, "PrintID"))) Then list.CheckSelection.SelectRow(i, True)
+                                                       Next
+                                                       Session.Press(f, "btnSave")
+                                                   End Sub)
+        Session.Press(screen, "btnGrid")
+        Dim rows = Session.Find(Of GridView)(screen, "dgbGrid")
+        Assert.Equal({Material & " 50", "T38N 7"}, Enumerable.Range(0, rows.RowCount).Where(Function(i) CStr(rows.GetRowCellValue(i, "DocumentID")) = "T38E-11").Select(Function(i) rows.GetRowCellValue(i, "ItemID") & " " & CDec(rows.GetRowCellValue(i, "QtyUM1")).ToString("0")).OrderBy(Function(l) l).ToArray())
+    End Sub
+
     ' MM45's and MM46's pivot reads the table their procedure writes: on OrderReceived's receipt, the pivot file holds its document.
     <Theory>
     <InlineData("MM45")>
@@ -756,6 +781,29 @@ Public Class MMTests
         Assert.Equal({Product & "|30"}, Enumerable.Range(0, lines.RowCount).Select(Function(i) lines.GetRowCellValue(i, "FItemID") & "|" & CDec(lines.GetRowCellValue(i, "QtyUM1")).ToString("0")))
     End Sub
 
+    ' MO's plan number typed in its tools: of the plan's two lines, only the one of the order's stage comes in.
+    <Fact>
+    Public Sub Order_PlanNumberTakesOnlyTheLinesOfTheOrdersStage()
+        Items()
+        Exec("INSERT IGNORE INTO CL_tblPMStage (StageID, StageName1) VALUES ('T38S1', 'Cắt thử'), ('T38S2', 'May thử')")
+        Exec("UPDATE CL_tblItemList SET StageID = IF(ItemID = '" & Product & "', 'T38S1', 'T38S2') WHERE ItemID IN ('" & Product & "', '" & Material & "')")
+        Exec("REPLACE INTO MM_tblMaster (MRowID, MasterID, MasterDate, BranchID, iApp) VALUES ('T38PT', 'T38P-T', CURDATE(), '" & JS_BranchID & "', 3)")
+        Exec("REPLACE INTO MM_tblMasterR (RowID, MRowID, ItemID, QtyUM1, DevDate) VALUES ('T38RT1', 'T38PT', '" & Product & "', 40, CURDATE()), ('T38RT2', 'T38PT', '" & Material & "', 20, CURDATE())")
+        Dim screen = Session.Open("MO")
+        Session.Press(Session.Find(Of Control)(screen, "JS_ActionBar1"), "btnAdd")
+        Session.Enter(screen, "cmbStageID", "T38S1")
+        Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabDetail")
+        tabs.GetType().GetMethod("RaiseHeaderButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(tabs, {tabs.CustomHeaderButtons.Cast(Of Object).Single(Function(b) "Tool".Equals(CObj(b).Tag))})
+        Session.Enter(screen, "txtMPID", "T38P-T")
+        Try
+            Session.Press(screen, "btnMPID")
+        Finally
+            Exec("CALL MM_spMaster_Del('T38PT')")
+        End Try
+        Dim lines = Session.Find(Of GridView)(screen, "dgvItemF")
+        Assert.Equal({Product & "|40"}, Enumerable.Range(0, lines.RowCount).Select(Function(i) lines.GetRowCellValue(i, "FItemID") & "|" & CDec(lines.GetRowCellValue(i, "QtyUM1")).ToString("0")))
+    End Sub
+
     ' MO's request picker (its tools' request number button): the approved request is listed, and its line ticked comes in as the
     ' order's product line.
     <Fact>
@@ -919,6 +967,20 @@ Public Class MMTests
         Exec("DELETE FROM MM_tblOrderF WHERE MRowID = 'T38O23'")
         Exec("DELETE FROM MM_tblOrder WHERE MRowID = 'T38O23'")
         Exec("CALL MM_spMaster_Del('T38PS')")
+    End Sub
+
+    ' MW's list shows the order that a statistic's line records.
+    <Fact>
+    Public Sub Statistic_ListShowsTheOrderOfItsLines()
+        OrderReceived()
+        Exec("REPLACE INTO MM_tblStatistic (MRowID, DocumentID, DocumentDate, BranchID) VALUES ('T38W1', 'T38W-1', CURDATE(), '" & JS_BranchID & "')")
+        Exec("REPLACE INTO MM_tblStatisticItem (RowID, MRowID, MOMRowID, ViewI3ID, QtyUM1) VALUES ('T38WI1', 'T38W1', 'T38O11', '" & Product & "||', 5)")
+        Try
+            Dim list = Session.Find(Of GridView)(Session.Open("MW"), "dgvList")
+            Assert.Equal("T38O-11", CStr(list.GetRowCellValue(Enumerable.Range(0, list.RowCount).Single(Function(i) CStr(list.GetRowCellValue(i, "DocumentID")) = "T38W-1"), "MOID")))
+        Finally
+            Exec("CALL MM_spStatistic_Del('T38W1')")
+        End Try
     End Sub
 
     ' The capacity reports over the 6 working days from today, 30 laid on machine A on a working day: what is left of the category's

@@ -273,6 +273,33 @@ Public Class OMTests
         Assert.Contains(Session.Printed(Application.OpenForms.OfType(Of Welvotro.FR.FR_frmMaster).Last()), Function(l) l.Split(" "c).Contains(value))
     End Sub
 
+    ' OM49 with two products picked in its list: the lines of both, the order's two and the receipt's.
+    <Fact>
+    Public Sub Analysis_WithTwoProductsPickedShowsTheLinesOfBoth()
+        Clear()
+        Receipt()
+        Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1, UMID, UMID1, Factor, Factor1, iItem, StoreID) VALUES ('T8OX', 'Quần gia công thử', 'CAI', 'CAI', 1, 1, 7, 'T8OK')")
+        Exec("REPLACE INTO MM_tblOrderF (RowID, MRowID, FItemID, UMID, QtyUM, QtyUM1, CostOM, AmtBefVat, DateTime2) VALUES ('T8OO1X', 'T8OO1', 'T8OX', 'CAI', 50, 50, 80, 4000, CURDATE())")
+        JS_dtItem = Nothing
+        Dim screen = Session.Open("OM49")
+        Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date1 = Today
+        Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date2 = Today
+        Dim picker = Session.Find(Of Welvotro.AP.AP_ucPrintListed)(screen, "AP_ItemListed1")
+        Dim box = Session.Find(Of DevExpress.XtraEditors.ButtonEdit)(picker, "txtID")
+        OnDialog(Of Welvotro.AP.AP_frmPrintList)(Sub(f)
+                                                     Session.Find(Of JS_FindBar)(f, "JS_FindBar1").Find()
+                                                     Dim list = Session.Find(Of JS_GridView)(f, "dgvList")
+                                                     For i = 0 To list.RowCount - 1
+                                                         If {Item, "T8OX"}.Contains(CStr(list.GetRowCellValue(i, "PrintID"))) Then list.CheckSelection.SelectRow(i, True)
+                                                     Next
+                                                     Session.Press(f, "btnSave")
+                                                 End Sub, Sub() box.PerformClick(box.Properties.Buttons(0)))
+        Assert.Equal("<Listed>", picker.Text)
+        Session.Press(screen, "btnGrid")
+        Dim rows = Session.Find(Of GridView)(screen, "dgbGrid")
+        Assert.Equal({"T8OF-1 T8OF", "T8OO-1 T8OF", "T8OO-1 T8OX"}, Enumerable.Range(0, rows.RowCount).Select(Function(i) rows.GetRowCellValue(i, "DocumentID") & " " & rows.GetRowCellValue(i, "FItemID")).Where(Function(l) l.StartsWith("T8O")).OrderBy(Function(l) l).ToArray())
+    End Sub
+
     ' Each document's print as its screen offers it, on the list's document and the choice of its print dialog (OM's own has none):
     ' the preview shows the document's number above its line with the item and the value of the template's column (OO2: 100 ordered,
     ' 40 received and 10 returned leave 70 to make).

@@ -27,7 +27,8 @@ END //
 -- The plans' product lines still to order: IsLoad 0 those of the plans picked under SessionID (CZ_tblSelectedList), each split into
 -- production (1) and outsourcing (2) as the detailed plan splits what is to make (its item group's iSplitMP 3 outsourced, else made in
 -- house): planned (MP), ordered by the production (MO) or outsourcing orders (OO) and left (RM); IsLoad 1 those picked (CZ_tblItemList:
--- MPMRowID, SODRowID, ViewI3ID, AbcID the version) or of the plan numbered SessionID.
+-- MPMRowID, SODRowID, ViewI3ID, AbcID the version) or of the plan numbered SessionID; only the lines of the document's stage
+-- StageID (its items' StageID) where one is given ('' or ZZZ: every stage).
 CREATE PROCEDURE MM_spOrderF_GMP(IN SessionID VARCHAR(20), IN TransID VARCHAR(10), IN StageID VARCHAR(50), IN IsLoad BOOLEAN)
 BEGIN
     DROP TEMPORARY TABLE IF EXISTS MM_tmpGetOF;
@@ -41,8 +42,9 @@ BEGIN
                AND f.MPMRowID = r.MRowID AND f.SODRowID = r.SODRowID AND f.FItemID = r.ItemID AND f.FColorID = r.ColorID
                AND f.FSizeID = r.SizeID AND f.IsScrap = 0) AS QtyUM1MO2, CAST(0 AS DECIMAL(18,4)) AS QtyUM1
       FROM MM_tblMasterR r JOIN MM_tblMaster p ON p.MRowID = r.MRowID
-     WHERE (NOT IFNULL(IsLoad, 0) AND r.MRowID IN (SELECT l.MRowID FROM CZ_tblSelectedList l WHERE l.SessionID = SessionID))
-        OR (IFNULL(IsLoad, 0) AND (p.MasterID = SessionID OR r.MRowID IN (SELECT z.MPMRowID FROM CZ_tblItemList z WHERE z.SessionID = SessionID)))
+     WHERE ((NOT IFNULL(IsLoad, 0) AND r.MRowID IN (SELECT l.MRowID FROM CZ_tblSelectedList l WHERE l.SessionID = SessionID))
+            OR (IFNULL(IsLoad, 0) AND (p.MasterID = SessionID OR r.MRowID IN (SELECT z.MPMRowID FROM CZ_tblItemList z WHERE z.SessionID = SessionID))))
+       AND (IFNULL(StageID, '') IN ('', 'ZZZ') OR EXISTS (SELECT 1 FROM CL_tblItemList c WHERE c.ItemID = r.ItemID AND c.StageID = StageID))
      GROUP BY p.MasterID, p.MasterDate, r.MRowID, r.SOMRowID, r.SODRowID, r.ItemID, r.ColorID, r.SizeID, r.VerID, r.DevDate;
     UPDATE MM_tmpGetOF g SET g.QtyUM1 = g.QtyUM1MP - g.QtyUM1MO;
     IF NOT IFNULL(IsLoad, 0) THEN

@@ -2,9 +2,9 @@
 -- against what was issued to the orders (IM_tblEntryItem lines out with MOMRowID the order, less lines in and clearings), moved between them
 -- (MM_tblMoveM) and received from them with the materials used (MM_tblProductF, MM_tblProductM), dated up to Date2 (lists: Date1..Date2).
 -- The orders: iTrans 2 production (MO), 3 outsourcing (OO), else both; iMO 1 not closed by Date2, 2 made Date1..Date2, 3 not closed,
--- else made by Date2; SOID, MPID, MOID, ObjectID, StageID, RItemID, FItemID, MItemID: '' or '%' all, '<Listed>' the codes picked under
--- SessionID (SO, MP, MO, CLO, CLXMS, CLIR, CLIF, CLI), else that code; the branches picked (ADB) when IsBranch. Each fills z<OutputName>_MM_tmp…
--- for its pivot and returns its rows when IsReturn.
+-- else made by Date2; SOID, MPID, MOID, ObjectID, StageID, RItemID, FItemID, MItemID, CreatorID (the order's): '' or '%' all, '<Listed>'
+-- the codes picked under SessionID (SO, MP, MO, CLO, CLXMS, CLIR, CLIF, CLIM, ADU), else that code; the branches picked (ADB) when
+-- IsBranch. Each fills z<OutputName>_MM_tmp… for its pivot and returns its rows when IsReturn.
 
 DELIMITER //
 
@@ -16,10 +16,19 @@ BEGIN
         OR (`Value` = '<Listed>' AND EXISTS (SELECT 1 FROM MM_tmpRptPick k WHERE k.ListID = ListID AND k.PrintID = Code));
 END //
 
+-- A quantity Qty in unit 1 of the item in the unit UMID: its unit 2 by Factor1, its unit 3 by Factor3; in unit 1 where UMID is blank
+-- or none of the item's units.
+CREATE FUNCTION MM_fnQtyUM(pItemID VARCHAR(50), pQty DECIMAL(18,4), pUMID VARCHAR(50)) RETURNS DECIMAL(18,4)
+    READS SQL DATA
+BEGIN
+    RETURN pQty * IFNULL((SELECT CASE WHEN IFNULL(pUMID, '') IN ('', c.UMID1) THEN 1 WHEN pUMID = c.UMID2 THEN c.Factor1
+                                      WHEN pUMID = c.UMID3 THEN c.Factor3 ELSE 1 END FROM CL_tblItemList c WHERE c.ItemID = pItemID), 1);
+END //
+
 -- The orders' product lines (MM_tmpRptF) that the filters take, with the order's header.
 CREATE PROCEDURE MM_spRpt_Orders(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN SOID VARCHAR(50), IN MPID VARCHAR(50),
     IN MOID VARCHAR(50), IN ObjectID VARCHAR(50), IN StageID VARCHAR(50), IN RItemID VARCHAR(50), IN FItemID VARCHAR(50), IN iMO TINYINT,
-    IN iTrans TINYINT, IN IsBranch BOOLEAN)
+    IN iTrans TINYINT, IN IsBranch BOOLEAN, IN CreatorID VARCHAR(20))
 BEGIN
     DROP TEMPORARY TABLE IF EXISTS MM_tmpRptPick;
     CREATE TEMPORARY TABLE MM_tmpRptPick AS
@@ -44,7 +53,27 @@ BEGIN
             OR o.BranchID IN (SELECT k.PrintID FROM MM_tmpRptPick k WHERE k.ListID = 'ADB'))
        AND (MM_fnRptIn(o.OrderID, MOID, 'MO') OR MM_fnRptIn(o.MRowID, MOID, 'MO')) AND MM_fnRptIn(o.ObjectID, ObjectID, 'CLO')
        AND MM_fnRptIn(o.StageID, StageID, 'CLXMS') AND MM_fnRptIn(IFNULL(s.OrderID, ''), SOID, 'SO') AND MM_fnRptIn(IFNULL(p.MasterID, ''), MPID, 'MP')
-       AND MM_fnRptIn(IFNULL(d.ItemID, f.FItemID), RItemID, 'CLIR') AND MM_fnRptIn(f.FItemID, FItemID, 'CLIF');
+       AND MM_fnRptIn(IFNULL(d.ItemID, f.FItemID), RItemID, 'CLIR') AND MM_fnRptIn(f.FItemID, FItemID, 'CLIF')
+       AND MM_fnRptIn(o.CreatorID, CreatorID, 'ADU');
+END //
+
+-- Adds to MM_tmpRptOut one column a day named yyyyMMdd from Date1 - 1 to Date2, as the schedules' DateColAdd lays them out: each the
+-- quantity QtyCol of the rows due (DevDate) that day, the first (overdue) that of the rows due before Date1.
+CREATE PROCEDURE MM_spRpt_Days(IN Date1 DATE, IN Date2 DATE, IN QtyCol VARCHAR(64))
+BEGIN
+    DECLARE d DATE DEFAULT Date1 - INTERVAL 1 DAY;
+    SET @MM_cols = '';
+    WHILE d <= Date2 AND DATEDIFF(d, Date1) < 400 DO
+        SET @MM_cols = CONCAT(@MM_cols, ', CAST(IF(DATE(t.DevDate) ', IF(d < Date1, '<', '='), ' ''', GREATEST(d, Date1), ''', t.`', QtyCol,
+            '`, 0) AS DECIMAL(18,4)) AS `', DATE_FORMAT(d, '%Y%m%d'), '`');
+        SET d = d + INTERVAL 1 DAY;
+    END WHILE;
+    DROP TEMPORARY TABLE IF EXISTS MM_tmpRptDay;
+    SET @MM_sql = CONCAT('CREATE TEMPORARY TABLE MM_tmpRptDay AS SELECT t.*', @MM_cols, ' FROM MM_tmpRptOut t');
+    PREPARE MM_stmt FROM @MM_sql; EXECUTE MM_stmt; DEALLOCATE PREPARE MM_stmt;
+    DROP TEMPORARY TABLE MM_tmpRptOut;
+    CREATE TEMPORARY TABLE MM_tmpRptOut AS SELECT t.* FROM MM_tmpRptDay t;
+    DROP TEMPORARY TABLE MM_tmpRptDay;
 END //
 
 -- Writes MM_tmpRptOut to z<OutputName>_<Name> and returns it when IsReturn.
@@ -66,7 +95,7 @@ CREATE PROCEDURE MM_rptMOTrialF(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date
     IN MOID VARCHAR(50), IN ObjectID VARCHAR(50), IN StageID VARCHAR(50), IN RItemID VARCHAR(50), IN FItemID VARCHAR(50), IN iMO TINYINT,
     IN iTrans TINYINT, IN IsBal BOOLEAN, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN CreatorID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
-    CALL MM_spRpt_Orders(SessionID, Date1, Date2, SOID, MPID, MOID, ObjectID, StageID, RItemID, FItemID, iMO, iTrans, IsBranch);
+    CALL MM_spRpt_Orders(SessionID, Date1, Date2, SOID, MPID, MOID, ObjectID, StageID, RItemID, FItemID, iMO, iTrans, IsBranch, CreatorID);
     DROP TEMPORARY TABLE IF EXISTS MM_tmpRptOut;
     CREATE TEMPORARY TABLE MM_tmpRptOut AS
     SELECT q.*, q.QtyUM1MO - q.QtyUM1MT AS QtyUM1OR, q.QtyUM2MO - q.QtyUM2MT AS QtyUM2OR
@@ -117,7 +146,7 @@ BEGIN
                      WHERE u.MOMRowID IN (SELECT f.MOMRowID FROM MM_tmpRptF f) AND e.DocumentDate <= Date2) x
              GROUP BY x.MOMRowID, x.ItemID, x.ColorID, x.SizeID) q ON q.MOMRowID = o.MOMRowID
       LEFT JOIN CL_tblItemList c ON c.ItemID = q.ItemID
-     WHERE MM_fnRptIn(q.ItemID, MItemID, 'CLI');
+     WHERE MM_fnRptIn(q.ItemID, MItemID, 'CLIM');
 END //
 
 -- MM82: each material of the orders: set (MO, of it the loss ML), issued less taken back (MET), still to issue (OR), what the order
@@ -126,7 +155,7 @@ CREATE PROCEDURE MM_rptMOTrialM(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date
     IN MOID VARCHAR(50), IN ObjectID VARCHAR(50), IN StageID VARCHAR(50), IN RItemID VARCHAR(50), IN MItemID VARCHAR(50), IN iMO TINYINT,
     IN iTrans TINYINT, IN IsBal BOOLEAN, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN CreatorID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
-    CALL MM_spRpt_Orders(SessionID, Date1, Date2, SOID, MPID, MOID, ObjectID, StageID, RItemID, '', iMO, iTrans, IsBranch);
+    CALL MM_spRpt_Orders(SessionID, Date1, Date2, SOID, MPID, MOID, ObjectID, StageID, RItemID, '', iMO, iTrans, IsBranch, CreatorID);
     CALL MM_spRpt_Materials(Date2, MItemID);
     DROP TEMPORARY TABLE IF EXISTS MM_tmpRptOut;
     CREATE TEMPORARY TABLE MM_tmpRptOut AS
@@ -150,7 +179,7 @@ CREATE PROCEDURE MM_rptMOBalM(IN SessionID VARCHAR(20), IN Date2 DATE, IN SOID V
     IN ObjectID VARCHAR(50), IN StageID VARCHAR(50), IN RItemID VARCHAR(50), IN MItemID VARCHAR(50), IN iTrans TINYINT, IN IsBranch BOOLEAN,
     IN IsReturn BOOLEAN, IN CreatorID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
-    CALL MM_spRpt_Orders(SessionID, Date2, Date2, SOID, MPID, MOID, ObjectID, StageID, RItemID, '', 0, iTrans, IsBranch);
+    CALL MM_spRpt_Orders(SessionID, Date2, Date2, SOID, MPID, MOID, ObjectID, StageID, RItemID, '', 0, iTrans, IsBranch, CreatorID);
     CALL MM_spRpt_Materials(Date2, MItemID);
     DROP TEMPORARY TABLE IF EXISTS MM_tmpRptOut;
     CREATE TEMPORARY TABLE MM_tmpRptOut AS
@@ -165,12 +194,13 @@ BEGIN
     CALL MM_spRpt_Out('MM_tmpMOBalM2', OutputName, IsReturn);
 END //
 
--- MM84: the product lines still to receive at Date2, by their delivery date.
-CREATE PROCEDURE MM_rptMOschd(IN SessionID VARCHAR(20), IN Date2 DATE, IN SOID VARCHAR(50), IN MPID VARCHAR(50), IN MOID VARCHAR(50),
+-- MM84: the product lines still to receive at Date2, by their delivery date, with what is still to receive under each day from Date1
+-- to Date2 (MM_spRpt_Days).
+CREATE PROCEDURE MM_rptMOschd(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN SOID VARCHAR(50), IN MPID VARCHAR(50), IN MOID VARCHAR(50),
     IN ObjectID VARCHAR(50), IN StageID VARCHAR(50), IN RItemID VARCHAR(50), IN FItemID VARCHAR(50), IN iTrans TINYINT, IN IsBranch BOOLEAN,
     IN IsReturn BOOLEAN, IN CreatorID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
-    CALL MM_spRpt_Orders(SessionID, Date2, Date2, SOID, MPID, MOID, ObjectID, StageID, RItemID, FItemID, 3, iTrans, IsBranch);
+    CALL MM_spRpt_Orders(SessionID, Date2, Date2, SOID, MPID, MOID, ObjectID, StageID, RItemID, FItemID, 3, iTrans, IsBranch, CreatorID);
     DROP TEMPORARY TABLE IF EXISTS MM_tmpRptOut;
     CREATE TEMPORARY TABLE MM_tmpRptOut AS
     SELECT q.*, q.QtyUM1MO - q.QtyUM1MF AS QtyUM1RM
@@ -182,6 +212,7 @@ BEGIN
               FROM MM_tmpRptF f WHERE f.IsScrap = 0) q
      WHERE q.QtyUM1MO > q.QtyUM1MF
      ORDER BY q.DevDate, q.MOID, q.FItemID;
+    CALL MM_spRpt_Days(Date1, Date2, 'QtyUM1RM');
     CALL MM_spRpt_Out('MM_tmpMOschd2', OutputName, IsReturn);
 END //
 
@@ -216,7 +247,7 @@ BEGIN
                    MAX(f.RSizeID) AS RSizeID
               FROM MM_tmpRptF f GROUP BY f.MOMRowID) o ON o.MOMRowID = l.MOMRowID
       LEFT JOIN CL_tblItemList c ON c.ItemID = l.ItemID LEFT JOIN CL_tblItemList fc ON fc.ItemID = SUBSTRING_INDEX(l.ViewF3ID, '|', 1)
-     WHERE e.DocumentDate BETWEEN Date1 AND Date2 AND MM_fnRptIn(l.ItemID, MItemID, 'CLI')
+     WHERE e.DocumentDate BETWEEN Date1 AND Date2 AND MM_fnRptIn(l.ItemID, MItemID, 'CLIM')
      ORDER BY e.DocumentDate, e.DocumentID, o.MOID;
 END //
 
@@ -225,7 +256,7 @@ CREATE PROCEDURE MM_rptMOListME(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date
     IN MOID VARCHAR(50), IN ObjectID VARCHAR(50), IN StageID VARCHAR(50), IN RItemID VARCHAR(50), IN FItemID VARCHAR(50), IN MItemID VARCHAR(50),
     IN iMO TINYINT, IN iTrans TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN CreatorID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
-    CALL MM_spRpt_Orders(SessionID, Date1, Date2, SOID, MPID, MOID, ObjectID, StageID, RItemID, FItemID, iMO, iTrans, IsBranch);
+    CALL MM_spRpt_Orders(SessionID, Date1, Date2, SOID, MPID, MOID, ObjectID, StageID, RItemID, FItemID, iMO, iTrans, IsBranch, CreatorID);
     CALL MM_spRpt_Lines(Date1, Date2, 1, MItemID);
     CALL MM_spRpt_Out('MM_tmpMOListME2', OutputName, IsReturn);
 END //
@@ -235,7 +266,7 @@ CREATE PROCEDURE MM_rptMOListMU(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date
     IN MOID VARCHAR(50), IN ObjectID VARCHAR(50), IN StageID VARCHAR(50), IN RItemID VARCHAR(50), IN FItemID VARCHAR(50), IN MItemID VARCHAR(50),
     IN iMO TINYINT, IN iTrans TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN CreatorID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
-    CALL MM_spRpt_Orders(SessionID, Date1, Date2, SOID, MPID, MOID, ObjectID, StageID, RItemID, FItemID, iMO, iTrans, IsBranch);
+    CALL MM_spRpt_Orders(SessionID, Date1, Date2, SOID, MPID, MOID, ObjectID, StageID, RItemID, FItemID, iMO, iTrans, IsBranch, CreatorID);
     CALL MM_spRpt_Lines(Date1, Date2, 2, MItemID);
     CALL MM_spRpt_Out('MM_tmpMOListMU2', OutputName, IsReturn);
 END //
@@ -245,7 +276,7 @@ CREATE PROCEDURE MM_rptMOListMF(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date
     IN MOID VARCHAR(50), IN ObjectID VARCHAR(50), IN StageID VARCHAR(50), IN RItemID VARCHAR(50), IN FItemID VARCHAR(50), IN iMO TINYINT,
     IN iTrans TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN CreatorID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
-    CALL MM_spRpt_Orders(SessionID, Date1, Date2, SOID, MPID, MOID, ObjectID, StageID, RItemID, FItemID, iMO, iTrans, IsBranch);
+    CALL MM_spRpt_Orders(SessionID, Date1, Date2, SOID, MPID, MOID, ObjectID, StageID, RItemID, FItemID, iMO, iTrans, IsBranch, CreatorID);
     CALL MM_spRpt_Lines(Date1, Date2, 3, '');
     CALL MM_spRpt_Out('MM_tmpMOListMF2', OutputName, IsReturn);
 END //
@@ -256,7 +287,7 @@ CREATE PROCEDURE MM_rptMOclosed(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date
     IN MOID VARCHAR(50), IN ObjectID VARCHAR(50), IN StageID VARCHAR(50), IN RItemID VARCHAR(50), IN FItemID VARCHAR(50), IN iMO TINYINT,
     IN iTrans TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN CreatorID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
-    CALL MM_spRpt_Orders(SessionID, Date1, Date2, SOID, MPID, MOID, ObjectID, StageID, RItemID, FItemID, iMO, iTrans, IsBranch);
+    CALL MM_spRpt_Orders(SessionID, Date1, Date2, SOID, MPID, MOID, ObjectID, StageID, RItemID, FItemID, iMO, iTrans, IsBranch, CreatorID);
     CALL MM_spRpt_Materials(Date2, '');
     DROP TEMPORARY TABLE IF EXISTS MM_tmpRptOut;
     CREATE TEMPORARY TABLE MM_tmpRptOut AS
@@ -276,25 +307,27 @@ BEGIN
 END //
 
 -- MM89: each order's balance: its materials (MOM), products (MOF), scrap (MOS) and the materials' loss (MOL) set, against the
--- materials used (MFM), products (MFF) and scrap (MFS) received, and the loss (MFL: used less the norm for the products received).
+-- materials used (MFM), products (MFF) and scrap (MFS) received, and the loss (MFL: used less the norm for the products received),
+-- in the unit UMID (MM_fnQtyUM).
 CREATE PROCEDURE MM_rptMOTrial(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN SOID VARCHAR(50), IN MPID VARCHAR(50),
     IN MOID VARCHAR(50), IN ObjectID VARCHAR(50), IN StageID VARCHAR(50), IN RItemID VARCHAR(50), IN FItemID VARCHAR(50), IN UMID VARCHAR(50),
     IN iMO TINYINT, IN iTrans TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN CreatorID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
-    CALL MM_spRpt_Orders(SessionID, Date1, Date2, SOID, MPID, MOID, ObjectID, StageID, RItemID, FItemID, iMO, iTrans, IsBranch);
+    CALL MM_spRpt_Orders(SessionID, Date1, Date2, SOID, MPID, MOID, ObjectID, StageID, RItemID, FItemID, iMO, iTrans, IsBranch, CreatorID);
     DROP TEMPORARY TABLE IF EXISTS MM_tmpRptOut;
     CREATE TEMPORARY TABLE MM_tmpRptOut AS
     SELECT q.*, CAST(q.QtyMFM - q.QtyMOM * IF(q.QtyMOF = 0, 0, LEAST(1, q.QtyMFF / q.QtyMOF)) AS DECIMAL(18,4)) AS QtyMFL
       FROM (SELECT f.TransID, f.MOID, f.OrderDate, f.ObjectID, f.ObjectName1, f.SOID, f.MPID, MAX(f.RItemID) AS RItemID, MAX(f.RColorID) AS RColorID,
-                   MAX(f.RSizeID) AS RSizeID, SUM(IF(f.IsScrap, 0, f.QtyUM1)) AS QtyMOF, SUM(IF(f.IsScrap, f.QtyUM1, 0)) AS QtyMOS,
-                   (SELECT IFNULL(SUM(m.QtyUM1), 0) FROM MM_tblOrderM m WHERE m.MRowID = f.MOMRowID) AS QtyMOM,
-                   (SELECT CAST(IFNULL(SUM(m.QtyUM1 * m.LossPer / (100 + m.LossPer)), 0) AS DECIMAL(18,4)) FROM MM_tblOrderM m
-                     WHERE m.MRowID = f.MOMRowID) AS QtyMOL,
-                   (SELECT IFNULL(SUM(u.QtyUM1), 0) FROM MM_tblProductM u JOIN GA_tblEntry e ON e.MRowID = u.MRowID
+                   MAX(f.RSizeID) AS RSizeID, SUM(IF(f.IsScrap, 0, MM_fnQtyUM(f.FItemID, f.QtyUM1, UMID))) AS QtyMOF,
+                   SUM(IF(f.IsScrap, MM_fnQtyUM(f.FItemID, f.QtyUM1, UMID), 0)) AS QtyMOS,
+                   (SELECT IFNULL(SUM(MM_fnQtyUM(m.MItemID, m.QtyUM1, UMID)), 0) FROM MM_tblOrderM m WHERE m.MRowID = f.MOMRowID) AS QtyMOM,
+                   (SELECT CAST(IFNULL(SUM(MM_fnQtyUM(m.MItemID, m.QtyUM1, UMID) * m.LossPer / (100 + m.LossPer)), 0) AS DECIMAL(18,4))
+                      FROM MM_tblOrderM m WHERE m.MRowID = f.MOMRowID) AS QtyMOL,
+                   (SELECT IFNULL(SUM(MM_fnQtyUM(u.MItemID, u.QtyUM1, UMID)), 0) FROM MM_tblProductM u JOIN GA_tblEntry e ON e.MRowID = u.MRowID
                      WHERE u.MOMRowID = f.MOMRowID AND e.DocumentDate <= Date2) AS QtyMFM,
-                   (SELECT IFNULL(SUM(p.QtyUM1), 0) FROM MM_tblProductF p JOIN GA_tblEntry e ON e.MRowID = p.MRowID
+                   (SELECT IFNULL(SUM(MM_fnQtyUM(p.FItemID, p.QtyUM1, UMID)), 0) FROM MM_tblProductF p JOIN GA_tblEntry e ON e.MRowID = p.MRowID
                      WHERE p.MOMRowID = f.MOMRowID AND p.IsScrap = 0 AND e.DocumentDate <= Date2) AS QtyMFF,
-                   (SELECT IFNULL(SUM(p.QtyUM1), 0) FROM MM_tblProductF p JOIN GA_tblEntry e ON e.MRowID = p.MRowID
+                   (SELECT IFNULL(SUM(MM_fnQtyUM(p.FItemID, p.QtyUM1, UMID)), 0) FROM MM_tblProductF p JOIN GA_tblEntry e ON e.MRowID = p.MRowID
                      WHERE p.MOMRowID = f.MOMRowID AND p.IsScrap = 1 AND e.DocumentDate <= Date2) AS QtyMFS
               FROM MM_tmpRptF f
              GROUP BY f.MOMRowID, f.TransID, f.MOID, f.OrderDate, f.ObjectID, f.ObjectName1, f.SOID, f.MPID) q

@@ -39,7 +39,7 @@ CREATE PROCEDURE MM_rptMPtrial(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2
     IN RItemID VARCHAR(50), IN ItemID VARCHAR(50), IN iMP TINYINT, IN IsBal BOOLEAN, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN,
     IN CreatorID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
-    CALL MM_spRpt_Plans(SessionID, Date1, Date2, SOID, MPID, RItemID, ItemID, iMP, IsBranch);
+    CALL MM_spRpt_Plans(SessionID, Date1, Date2, SOID, MPID, RItemID, ItemID, iMP, IsBranch, CreatorID);
     CALL MM_spRpt_PlanQty(Date2);
     DROP TEMPORARY TABLE IF EXISTS MM_tmpRptOut;
     CREATE TEMPORARY TABLE MM_tmpRptOut AS
@@ -60,14 +60,16 @@ BEGIN
 END //
 
 -- MM62: each plan line (GroupID), planned (RQ), in stock (BA), requested (MP), ordered (OD), received (WD) and still to receive
--- (WR = RQ - WD); its orders' lines in z<OutputName>_MM_tmpMPProgr3 (by GroupID). ItemGrpID: '' or '%' all, else that group.
+-- (WR = RQ - WD); its orders' lines in z<OutputName>_MM_tmpMPProgr3 (by GroupID). ItemGrpID: '' or '%' all, '<Listed>' the groups
+-- picked (CLIG), else that group.
 CREATE PROCEDURE MM_rptMPprogr(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN SOID VARCHAR(50), IN MPID VARCHAR(50),
     IN RItemID VARCHAR(50), IN ItemGrpID VARCHAR(50), IN ItemID VARCHAR(50), IN iMP TINYINT, IN IsBal BOOLEAN, IN IsBranch BOOLEAN,
     IN IsReturn BOOLEAN, IN CreatorID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
-    CALL MM_spRpt_Plans(SessionID, Date1, Date2, SOID, MPID, RItemID, ItemID, iMP, IsBranch);
+    CALL MM_spRpt_Plans(SessionID, Date1, Date2, SOID, MPID, RItemID, ItemID, iMP, IsBranch, CreatorID);
     DELETE p FROM MM_tmpRptP p
-     WHERE IFNULL(ItemGrpID, '') NOT IN ('', '%') AND NOT EXISTS (SELECT 1 FROM CL_tblItemList c WHERE c.ItemID = p.ItemID AND c.ItemGrpID = ItemGrpID);
+     WHERE NOT EXISTS (SELECT 1 FROM CL_tblItemList c WHERE c.ItemID = p.ItemID AND WM_fnIn(SessionID, 'CLIG', c.ItemGrpID, ItemGrpID))
+       AND IFNULL(ItemGrpID, '') NOT IN ('', '%');
     CALL MM_spRpt_PlanQty(Date2);
     DROP TEMPORARY TABLE IF EXISTS MM_tmpRptOut;
     CREATE TEMPORARY TABLE MM_tmpRptOut AS
@@ -99,7 +101,7 @@ END //
 CREATE PROCEDURE MM_rptMPclosed(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN SOID VARCHAR(50), IN MPID VARCHAR(50),
     IN RItemID VARCHAR(50), IN iMP TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN CreatorID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
-    CALL MM_spRpt_Plans(SessionID, Date1, Date2, SOID, MPID, RItemID, '', iMP, IsBranch);
+    CALL MM_spRpt_Plans(SessionID, Date1, Date2, SOID, MPID, RItemID, '', iMP, IsBranch, CreatorID);
     CALL MM_spRpt_PlanQty(Date2);
     DROP TEMPORARY TABLE IF EXISTS MM_tmpRptOut;
     CREATE TEMPORARY TABLE MM_tmpRptOut AS
@@ -114,12 +116,13 @@ BEGIN
     CALL MM_spRpt_Out('MM_tmpMPclosed', OutputName, IsReturn);
 END //
 
--- MM69: the plan lines by delivery date: planned (RQ), received (BA) and still to make (MP = RQ - BA); IsBal: those with some left.
+-- MM69: the plan lines by delivery date: planned (RQ), received (BA) and still to make (MP = RQ - BA), that under each day from Date1
+-- to Date2 (MM_spRpt_Days); IsBal: those with some left.
 CREATE PROCEDURE MM_rptMPschd(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN SOID VARCHAR(50), IN MPID VARCHAR(50),
     IN RItemID VARCHAR(50), IN ItemID VARCHAR(50), IN iMP TINYINT, IN IsBal BOOLEAN, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN,
     IN CreatorID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
-    CALL MM_spRpt_Plans(SessionID, Date1, Date2, SOID, MPID, RItemID, ItemID, iMP, IsBranch);
+    CALL MM_spRpt_Plans(SessionID, Date1, Date2, SOID, MPID, RItemID, ItemID, iMP, IsBranch, CreatorID);
     CALL MM_spRpt_PlanQty(Date2);
     DROP TEMPORARY TABLE IF EXISTS MM_tmpRptOut;
     CREATE TEMPORARY TABLE MM_tmpRptOut AS
@@ -129,6 +132,7 @@ BEGIN
      WHERE NOT IFNULL(IsBal, 0) OR q.QtyUM1 > q.QtyMF
      ORDER BY DevDate, q.MPID, q.ItemID;
     DROP TEMPORARY TABLE IF EXISTS MM_tmpRptQ;
+    CALL MM_spRpt_Days(Date1, Date2, 'QtyMPUM1');
     CALL MM_spRpt_Out('MM_tmpMPschd2', OutputName, IsReturn);
 END //
 

@@ -7,7 +7,7 @@ DELIMITER //
 -- The request lines (MM_tmpRptR) that the filters take: iTrans 2 production (MR), 3 outsourcing (OR), else both.
 CREATE PROCEDURE MM_spRpt_Requests(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN SOID VARCHAR(50), IN MPID VARCHAR(50),
     IN MRID VARCHAR(50), IN ObjectID VARCHAR(50), IN StageID VARCHAR(50), IN RItemID VARCHAR(50), IN ItemID VARCHAR(50), IN iMR TINYINT,
-    IN iTrans TINYINT, IN IsBranch BOOLEAN)
+    IN iTrans TINYINT, IN IsBranch BOOLEAN, IN CreatorID VARCHAR(20))
 BEGIN
     DROP TEMPORARY TABLE IF EXISTS MM_tmpRptPick;
     CREATE TEMPORARY TABLE MM_tmpRptPick AS
@@ -29,7 +29,8 @@ BEGIN
             OR h.BranchID IN (SELECT k.PrintID FROM MM_tmpRptPick k WHERE k.ListID = 'ADB'))
        AND MM_fnRptIn(h.RequireID, MRID, 'MR') AND MM_fnRptIn(h.ObjectID, ObjectID, 'CLO') AND MM_fnRptIn(h.StageID, StageID, 'CLXMS')
        AND MM_fnRptIn(IFNULL(s.OrderID, ''), SOID, 'SO') AND MM_fnRptIn(IFNULL(p.MasterID, ''), MPID, 'MP')
-       AND MM_fnRptIn(IFNULL(d.ItemID, i.FItemID), RItemID, 'CLIR') AND MM_fnRptIn(i.FItemID, ItemID, 'CLI');
+       AND MM_fnRptIn(IFNULL(d.ItemID, i.FItemID), RItemID, 'CLIR') AND MM_fnRptIn(i.FItemID, ItemID, 'CLI')
+       AND MM_fnRptIn(h.CreatorID, CreatorID, 'ADU');
 END //
 
 -- MM71: each request line, requested (MR), ordered (MO: the orders' lines on it) and still to order (RM); IsBal: those with some left.
@@ -37,7 +38,7 @@ CREATE PROCEDURE MM_rptMRTrial(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2
     IN MRID VARCHAR(50), IN ObjectID VARCHAR(50), IN StageID VARCHAR(50), IN RItemID VARCHAR(50), IN ItemID VARCHAR(50), IN iMR TINYINT,
     IN iTrans TINYINT, IN IsBal BOOLEAN, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN CreatorID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
-    CALL MM_spRpt_Requests(SessionID, Date1, Date2, SOID, MPID, MRID, ObjectID, StageID, RItemID, ItemID, iMR, iTrans, IsBranch);
+    CALL MM_spRpt_Requests(SessionID, Date1, Date2, SOID, MPID, MRID, ObjectID, StageID, RItemID, ItemID, iMR, iTrans, IsBranch, CreatorID);
     DROP TEMPORARY TABLE IF EXISTS MM_tmpRptOut;
     CREATE TEMPORARY TABLE MM_tmpRptOut AS
     SELECT q.TransID, q.MRID, q.MRDate, q.SOID, q.MPID, q.ObjectID, q.ObjectName1, q.StageName1, q.RItemID, q.RColorID, q.RSizeID, q.FItemID,
@@ -63,7 +64,7 @@ CREATE PROCEDURE MM_rptMRlogs(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 
     IN MRID VARCHAR(50), IN ObjectID VARCHAR(50), IN StageID VARCHAR(50), IN RItemID VARCHAR(50), IN ItemID VARCHAR(50), IN iMR TINYINT,
     IN iTrans TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN CreatorID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
-    CALL MM_spRpt_Requests(SessionID, Date1, Date2, SOID, MPID, MRID, ObjectID, StageID, RItemID, ItemID, iMR, iTrans, IsBranch);
+    CALL MM_spRpt_Requests(SessionID, Date1, Date2, SOID, MPID, MRID, ObjectID, StageID, RItemID, ItemID, iMR, iTrans, IsBranch, CreatorID);
     DROP TEMPORARY TABLE IF EXISTS MM_tmpRptOut;
     CREATE TEMPORARY TABLE MM_tmpRptOut AS
     SELECT q.*, q.QtyUM1MO - q.QtyUM1MF AS QtyUM1RM, q.QtyUM2MO - q.QtyUM2MF AS QtyUM2RM
@@ -86,7 +87,7 @@ END //
 
 -- The plans' product lines (MM_tmpRptP) that the filters take (iMP 1: plans not closed by Date2, else dated Date1..Date2).
 CREATE PROCEDURE MM_spRpt_Plans(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN SOID VARCHAR(50), IN MPID VARCHAR(50),
-    IN RItemID VARCHAR(50), IN ItemID VARCHAR(50), IN iMP TINYINT, IN IsBranch BOOLEAN)
+    IN RItemID VARCHAR(50), IN ItemID VARCHAR(50), IN iMP TINYINT, IN IsBranch BOOLEAN, IN CreatorID VARCHAR(20))
 BEGIN
     DROP TEMPORARY TABLE IF EXISTS MM_tmpRptPick;
     CREATE TEMPORARY TABLE MM_tmpRptPick AS
@@ -104,25 +105,30 @@ BEGIN
        AND (NOT IFNULL(IsBranch, 0) OR NOT EXISTS (SELECT 1 FROM MM_tmpRptPick k WHERE k.ListID = 'ADB')
             OR h.BranchID IN (SELECT k.PrintID FROM MM_tmpRptPick k WHERE k.ListID = 'ADB'))
        AND MM_fnRptIn(h.MasterID, MPID, 'MP') AND MM_fnRptIn(IFNULL(s.OrderID, ''), SOID, 'SO')
-       AND MM_fnRptIn(IFNULL(d.ItemID, r.ItemID), RItemID, 'CLIR') AND MM_fnRptIn(r.ItemID, ItemID, 'CLI');
+       AND MM_fnRptIn(IFNULL(d.ItemID, r.ItemID), RItemID, 'CLIR') AND MM_fnRptIn(r.ItemID, ItemID, 'CLI')
+       AND MM_fnRptIn(h.CreatorID, CreatorID, 'ADU');
 END //
 
--- MM63: the plans' lines given to requests: each request line made on a plan line.
+-- MM63: the plans' lines given to requests: each request line made on a plan line; IsBal: only the plan lines not yet requested in full.
 CREATE PROCEDURE MM_rptMPallocatedR(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN SOID VARCHAR(50), IN MPID VARCHAR(50),
     IN RItemID VARCHAR(50), IN ItemID VARCHAR(50), IN iMP TINYINT, IN IsBal BOOLEAN, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN,
     IN CreatorID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
-    CALL MM_spRpt_Plans(SessionID, Date1, Date2, SOID, MPID, RItemID, ItemID, iMP, IsBranch);
+    CALL MM_spRpt_Plans(SessionID, Date1, Date2, SOID, MPID, RItemID, ItemID, iMP, IsBranch, CreatorID);
     DROP TEMPORARY TABLE IF EXISTS MM_tmpRptOut;
     CREATE TEMPORARY TABLE MM_tmpRptOut AS
     SELECT h.TransID, h.RequireID AS MRID, h.RequireDate, h.ObjectID, IFNULL(b.ObjectName1, '') AS ObjectName1, p.MPID, p.SOID, p.RItemID,
            p.RColorID, p.RSizeID, p.ItemID, p.ItemName1, p.ColorID, p.SizeID, p.UMID1 AS UM1Name, SUM(i.QtyUM1) AS QtyUM1, p.UMID2 AS UM2Name,
            SUM(i.QtyUM2) AS QtyUM2
-      FROM (SELECT DISTINCT x.MPMRowID, x.MPID, x.SOID, x.SODRowID, x.RItemID, x.RColorID, x.RSizeID, x.ItemID, x.ItemName1, x.ColorID, x.SizeID,
-                   x.UMID1, x.UMID2 FROM MM_tmpRptP x) p
+      FROM (SELECT x.MPMRowID, x.MPID, x.SOID, x.SODRowID, x.RItemID, x.RColorID, x.RSizeID, x.ItemID, x.ItemName1, x.ColorID, x.SizeID,
+                   x.UMID1, x.UMID2, SUM(x.QtyUM1) AS QtyMP FROM MM_tmpRptP x
+             GROUP BY x.MPMRowID, x.MPID, x.SOID, x.SODRowID, x.RItemID, x.RColorID, x.RSizeID, x.ItemID, x.ItemName1, x.ColorID, x.SizeID,
+                   x.UMID1, x.UMID2) p
       JOIN MM_tblRequireItem i ON i.MPMRowID = p.MPMRowID AND i.SODRowID = p.SODRowID AND i.FItemID = p.ItemID AND i.FColorID = p.ColorID
            AND i.FSizeID = p.SizeID
       JOIN MM_tblRequire h ON h.MRowID = i.MRowID LEFT JOIN CL_tblObjectList b ON b.ObjectID = h.ObjectID
+     WHERE NOT IFNULL(IsBal, 0) OR p.QtyMP > (SELECT IFNULL(SUM(r.QtyUM1), 0) FROM MM_tblRequireItem r WHERE r.MPMRowID = p.MPMRowID
+               AND r.SODRowID = p.SODRowID AND r.FItemID = p.ItemID AND r.FColorID = p.ColorID AND r.FSizeID = p.SizeID)
      GROUP BY h.TransID, h.RequireID, h.RequireDate, h.ObjectID, b.ObjectName1, p.MPID, p.SOID, p.RItemID, p.RColorID, p.RSizeID, p.ItemID,
            p.ItemName1, p.ColorID, p.SizeID, p.UMID1, p.UMID2
      ORDER BY p.MPID, h.RequireDate, h.RequireID;
@@ -130,22 +136,26 @@ BEGIN
     CALL MM_spRpt_Out('MM_tmpMPallocatedR2', OutputName, IsReturn);
 END //
 
--- MM64: the plans' lines given to orders: each order line made on a plan line.
+-- MM64: the plans' lines given to orders: each order line made on a plan line; IsBal: only the plan lines not yet ordered in full.
 CREATE PROCEDURE MM_rptMPallocatedO(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN SOID VARCHAR(50), IN MPID VARCHAR(50),
     IN RItemID VARCHAR(50), IN ItemID VARCHAR(50), IN iMP TINYINT, IN IsBal BOOLEAN, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN,
     IN CreatorID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
-    CALL MM_spRpt_Plans(SessionID, Date1, Date2, SOID, MPID, RItemID, ItemID, iMP, IsBranch);
+    CALL MM_spRpt_Plans(SessionID, Date1, Date2, SOID, MPID, RItemID, ItemID, iMP, IsBranch, CreatorID);
     DROP TEMPORARY TABLE IF EXISTS MM_tmpRptOut;
     CREATE TEMPORARY TABLE MM_tmpRptOut AS
     SELECT o.TransID, o.OrderID AS MOID, o.OrderDate AS MODate, o.ObjectID, IFNULL(b.ObjectName1, '') AS ObjectName1, p.MPID, p.SOID, p.RItemID,
            p.RColorID, p.RSizeID, p.ItemID, p.ItemName1, p.ColorID, p.SizeID, p.UMID1 AS UM1Name, SUM(f.QtyUM1) AS QtyUM1, p.UMID2 AS UM2Name,
            SUM(f.QtyUM2) AS QtyUM2
-      FROM (SELECT DISTINCT x.MPMRowID, x.MPID, x.SOID, x.SODRowID, x.RItemID, x.RColorID, x.RSizeID, x.ItemID, x.ItemName1, x.ColorID, x.SizeID,
-                   x.UMID1, x.UMID2 FROM MM_tmpRptP x) p
+      FROM (SELECT x.MPMRowID, x.MPID, x.SOID, x.SODRowID, x.RItemID, x.RColorID, x.RSizeID, x.ItemID, x.ItemName1, x.ColorID, x.SizeID,
+                   x.UMID1, x.UMID2, SUM(x.QtyUM1) AS QtyMP FROM MM_tmpRptP x
+             GROUP BY x.MPMRowID, x.MPID, x.SOID, x.SODRowID, x.RItemID, x.RColorID, x.RSizeID, x.ItemID, x.ItemName1, x.ColorID, x.SizeID,
+                   x.UMID1, x.UMID2) p
       JOIN MM_tblOrderF f ON f.MPMRowID = p.MPMRowID AND f.SODRowID = p.SODRowID AND f.FItemID = p.ItemID AND f.FColorID = p.ColorID
            AND f.FSizeID = p.SizeID AND f.IsScrap = 0
       JOIN MM_tblOrder o ON o.MRowID = f.MRowID LEFT JOIN CL_tblObjectList b ON b.ObjectID = o.ObjectID
+     WHERE NOT IFNULL(IsBal, 0) OR p.QtyMP > (SELECT IFNULL(SUM(r.QtyUM1), 0) FROM MM_tblOrderF r WHERE r.MPMRowID = p.MPMRowID
+               AND r.SODRowID = p.SODRowID AND r.FItemID = p.ItemID AND r.FColorID = p.ColorID AND r.FSizeID = p.SizeID AND r.IsScrap = 0)
      GROUP BY o.TransID, o.OrderID, o.OrderDate, o.ObjectID, b.ObjectName1, p.MPID, p.SOID, p.RItemID, p.RColorID, p.RSizeID, p.ItemID,
            p.ItemName1, p.ColorID, p.SizeID, p.UMID1, p.UMID2
      ORDER BY p.MPID, o.OrderDate, o.OrderID;
@@ -153,12 +163,13 @@ BEGIN
     CALL MM_spRpt_Out('MM_tmpMPallocatedO2', OutputName, IsReturn);
 END //
 
--- MM47: the materials moved between orders dated Date1..Date2 (the giving order 1, the taking order 2).
+-- MM47: the materials moved between orders dated Date1..Date2 (the giving order 1, the taking order 2); materials picked under CLIM,
+-- the moves' creators under ADU.
 CREATE PROCEDURE MM_rptMaterialM(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN SOID VARCHAR(50), IN MPID VARCHAR(50),
     IN MOID VARCHAR(50), IN ObjectID VARCHAR(50), IN StageID VARCHAR(50), IN RItemID VARCHAR(50), IN FItemID VARCHAR(50), IN MItemID VARCHAR(50),
     IN iTrans TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN CreatorID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
-    CALL MM_spRpt_Orders(SessionID, Date1, Date2, SOID, MPID, MOID, ObjectID, StageID, RItemID, FItemID, 0, iTrans, IsBranch);
+    CALL MM_spRpt_Orders(SessionID, Date1, Date2, SOID, MPID, MOID, ObjectID, StageID, RItemID, FItemID, 0, iTrans, IsBranch, '');
     DROP TEMPORARY TABLE IF EXISTS MM_tmpRptOut;
     CREATE TEMPORARY TABLE MM_tmpRptOut AS
     SELECT d.TransID, d.DocumentID, d.DocumentDate, d.ObjectID, IFNULL(b.ObjectName1, '') AS ObjectName1, d.StageID,
@@ -177,7 +188,7 @@ BEGIN
       LEFT JOIN MM_tblMaster p1 ON p1.MRowID = v.MPMRowID1 LEFT JOIN MM_tblMaster p2 ON p2.MRowID = v.MPMRowID2
       LEFT JOIN CL_tblObjectList b ON b.ObjectID = d.ObjectID LEFT JOIN CL_tblPMStage g ON g.StageID = d.StageID
       LEFT JOIN CL_tblItemList c ON c.ItemID = v.MItemID
-     WHERE d.DocumentDate BETWEEN Date1 AND Date2 AND MM_fnRptIn(v.MItemID, MItemID, 'CLI')
+     WHERE d.DocumentDate BETWEEN Date1 AND Date2 AND MM_fnRptIn(v.MItemID, MItemID, 'CLIM') AND MM_fnRptIn(d.CreatorID, CreatorID, 'ADU')
        AND (v.MOMRowID1 IN (SELECT f.MOMRowID FROM MM_tmpRptF f) OR v.MOMRowID2 IN (SELECT f.MOMRowID FROM MM_tmpRptF f))
      ORDER BY d.DocumentDate, d.DocumentID, v.iRow;
     CALL MM_spRpt_Out('MM_tmpMaterialM', OutputName, IsReturn);
@@ -207,7 +218,7 @@ CREATE PROCEDURE MM_rptEvaluation(IN SessionID VARCHAR(20), IN Date1 DATE, IN Da
     IN MOID VARCHAR(50), IN ObjectID VARCHAR(50), IN StageID VARCHAR(50), IN RItemID VARCHAR(50), IN FItemID VARCHAR(50), IN iTrans TINYINT,
     IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN CreatorID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
-    CALL MM_spRpt_Orders(SessionID, Date1, Date2, SOID, MPID, MOID, ObjectID, StageID, RItemID, FItemID, 0, iTrans, IsBranch);
+    CALL MM_spRpt_Orders(SessionID, Date1, Date2, SOID, MPID, MOID, ObjectID, StageID, RItemID, FItemID, 0, iTrans, IsBranch, '');
     CALL MM_spRpt_Usage(Date1, Date2);
     DROP TEMPORARY TABLE IF EXISTS MM_tmpRptOut;
     CREATE TEMPORARY TABLE MM_tmpRptOut AS
@@ -218,27 +229,29 @@ BEGIN
       JOIN (SELECT f.MOMRowID, MAX(f.MOID) AS MOID, MAX(f.SOID) AS SOID, MAX(f.MPID) AS MPID FROM MM_tmpRptF f GROUP BY f.MOMRowID) o
         ON o.MOMRowID = u.MOMRowID
       LEFT JOIN CL_tblItemList c ON c.ItemID = u.ItemID
+     WHERE MM_fnRptIn(e.CreatorID, CreatorID, 'ADU')
      ORDER BY e.DocumentDate, e.DocumentID, u.ItemID;
     DROP TEMPORARY TABLE IF EXISTS MM_tmpRptE;
     CALL MM_spRpt_Out('MM_tmpEvaluation', OutputName, IsReturn);
 END //
 
 -- MM49: the production's balance by sales order, plan and requested item: the materials used (M), products (F) and scrap (S) received,
--- what was lost (D = M - F - S) and the shares of the materials (ProPer, ScrapPer, LostPer %).
+-- what was lost (D = M - F - S) and the shares of the materials (ProPer, ScrapPer, LostPer %), in the unit UMID (MM_fnQtyUM).
 CREATE PROCEDURE MM_rptManuTrial(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN SOID VARCHAR(50), IN MPID VARCHAR(50),
     IN MOID VARCHAR(50), IN ObjectID VARCHAR(50), IN StageID VARCHAR(50), IN RItemID VARCHAR(50), IN FItemID VARCHAR(50), IN UMID VARCHAR(50),
     IN iTrans TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    CALL MM_spRpt_Orders(SessionID, Date1, Date2, SOID, MPID, MOID, ObjectID, StageID, RItemID, FItemID, 0, iTrans, IsBranch);
+    CALL MM_spRpt_Orders(SessionID, Date1, Date2, SOID, MPID, MOID, ObjectID, StageID, RItemID, FItemID, 0, iTrans, IsBranch, '');
     DROP TEMPORARY TABLE IF EXISTS MM_tmpRptOut;
     CREATE TEMPORARY TABLE MM_tmpRptOut AS
     SELECT q.*, q.QtyUMM - q.QtyUMF - q.QtyUMS AS QtyUMD, CAST(IF(q.QtyUMM = 0, 0, q.QtyUMF * 100 / q.QtyUMM) AS DECIMAL(18,2)) AS ProPer,
            CAST(IF(q.QtyUMM = 0, 0, q.QtyUMS * 100 / q.QtyUMM) AS DECIMAL(18,2)) AS ScrapPer,
            CAST(IF(q.QtyUMM = 0, 0, (q.QtyUMM - q.QtyUMF - q.QtyUMS) * 100 / q.QtyUMM) AS DECIMAL(18,2)) AS LostPer
       FROM (SELECT o.SOID, o.MPID, o.RItemID, o.RColorID, o.RSizeID, SUM(x.QtyM) AS QtyUMM, SUM(x.QtyF) AS QtyUMF, SUM(x.QtyS) AS QtyUMS
-              FROM (SELECT u.MOMRowID, u.MRowID, u.QtyUM1 AS QtyM, 0 AS QtyF, 0 AS QtyS FROM MM_tblProductM u
+              FROM (SELECT u.MOMRowID, u.MRowID, MM_fnQtyUM(u.MItemID, u.QtyUM1, UMID) AS QtyM, 0 AS QtyF, 0 AS QtyS FROM MM_tblProductM u
                     UNION ALL
-                    SELECT p.MOMRowID, p.MRowID, 0, IF(p.IsScrap, 0, p.QtyUM1), IF(p.IsScrap, p.QtyUM1, 0) FROM MM_tblProductF p) x
+                    SELECT p.MOMRowID, p.MRowID, 0, IF(p.IsScrap, 0, MM_fnQtyUM(p.FItemID, p.QtyUM1, UMID)),
+                           IF(p.IsScrap, MM_fnQtyUM(p.FItemID, p.QtyUM1, UMID), 0) FROM MM_tblProductF p) x
               JOIN GA_tblEntry e ON e.MRowID = x.MRowID
               JOIN (SELECT f.MOMRowID, MAX(f.SOID) AS SOID, MAX(f.MPID) AS MPID, MAX(f.RItemID) AS RItemID, MAX(f.RColorID) AS RColorID,
                            MAX(f.RSizeID) AS RSizeID FROM MM_tmpRptF f GROUP BY f.MOMRowID) o ON o.MOMRowID = x.MOMRowID

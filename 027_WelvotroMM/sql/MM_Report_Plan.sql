@@ -43,8 +43,8 @@ BEGIN
                               WHERE o.iClosed = 0 AND p.IsScrap = 0 AND p.FItemID = n.ItemID AND p.FColorID = n.ColorID AND p.FSizeID = n.SizeID), 0)
                      AS QtyMF
               FROM MM_tmpRptNeed n LEFT JOIN CL_tblItemList c ON c.ItemID = n.ItemID
-             WHERE (IFNULL(ItemGrpID, '') IN ('', '%') OR c.ItemGrpID = ItemGrpID) AND (IFNULL(ItemID, '') IN ('', '%') OR n.ItemID = ItemID)
-               AND (IFNULL(ColorID, '') IN ('', '%') OR n.ColorID = ColorID) AND (IFNULL(SizeID, '') IN ('', '%') OR n.SizeID = SizeID)) q
+             WHERE WM_fnIn(SessionID, 'CLIG', IFNULL(c.ItemGrpID, ''), ItemGrpID) AND WM_fnIn(SessionID, 'CLI', n.ItemID, ItemID)
+               AND WM_fnIn(SessionID, 'CLC', n.ColorID, ColorID) AND WM_fnIn(SessionID, 'CLIZ', n.SizeID, SizeID)) q
      ORDER BY q.ItemGrpID, q.ItemID, q.ColorID, q.SizeID;
     DROP TEMPORARY TABLE IF EXISTS MM_tmpRptNeed;
     CALL MM_spRpt_Out('MM_tmpMPplan', OutputName, IsReturn);

@@ -27,7 +27,7 @@ END //
 
 -- The plans' product lines still to request: IsLoad 0 those of the plans picked under SessionID (CZ_tblSelectedList), split into
 -- production (1) and outsourcing (2) as MM_spOrderF_GMP's, requested by the production (MR) or outsourcing requests (OR); IsLoad 1 those
--- picked or of the plan numbered SessionID.
+-- picked or of the plan numbered SessionID; the lines of the stage StageID only, as MM_spOrderF_GMP's.
 CREATE PROCEDURE MM_spRequireItem_GMP(IN SessionID VARCHAR(20), IN TransID VARCHAR(10), IN StageID VARCHAR(50), IN IsLoad BOOLEAN)
 BEGIN
     DROP TEMPORARY TABLE IF EXISTS MM_tmpGetRQ;
@@ -41,8 +41,9 @@ BEGIN
                AND i.MPMRowID = r.MRowID AND i.SODRowID = r.SODRowID AND i.FItemID = r.ItemID AND i.FColorID = r.ColorID
                AND i.FSizeID = r.SizeID) AS QtyUM1MR2, CAST(0 AS DECIMAL(18,4)) AS QtyUM1
       FROM MM_tblMasterR r JOIN MM_tblMaster p ON p.MRowID = r.MRowID
-     WHERE (NOT IFNULL(IsLoad, 0) AND r.MRowID IN (SELECT l.MRowID FROM CZ_tblSelectedList l WHERE l.SessionID = SessionID))
-        OR (IFNULL(IsLoad, 0) AND (p.MasterID = SessionID OR r.MRowID IN (SELECT z.MPMRowID FROM CZ_tblItemList z WHERE z.SessionID = SessionID)))
+     WHERE ((NOT IFNULL(IsLoad, 0) AND r.MRowID IN (SELECT l.MRowID FROM CZ_tblSelectedList l WHERE l.SessionID = SessionID))
+            OR (IFNULL(IsLoad, 0) AND (p.MasterID = SessionID OR r.MRowID IN (SELECT z.MPMRowID FROM CZ_tblItemList z WHERE z.SessionID = SessionID))))
+       AND (IFNULL(StageID, '') IN ('', 'ZZZ') OR EXISTS (SELECT 1 FROM CL_tblItemList c WHERE c.ItemID = r.ItemID AND c.StageID = StageID))
      GROUP BY p.MasterID, p.MasterDate, r.MRowID, r.SOMRowID, r.SODRowID, r.ItemID, r.ColorID, r.SizeID, r.VerID, r.DevDate;
     UPDATE MM_tmpGetRQ g SET g.QtyUM1 = g.QtyUM1MP - g.QtyUM1MR;
     IF NOT IFNULL(IsLoad, 0) THEN
@@ -107,7 +108,8 @@ BEGIN
 END //
 
 -- The requests' lines still to order: IsLoad 0 those of the requests picked under SessionID (CZ_tblSelectedList), IsLoad 1 those
--- picked (CZ_tblItemList: MRMRowID, ViewI3ID, dRowID the version) or of the request numbered SessionID; as the order's lines.
+-- picked (CZ_tblItemList: MRMRowID, ViewI3ID, dRowID the version) or of the request numbered SessionID; as the order's lines; the
+-- lines of the stage StageID only, as MM_spOrderF_GMP's.
 CREATE PROCEDURE MM_spOrderF_GMR(IN SessionID VARCHAR(20), IN TransID VARCHAR(10), IN StageID VARCHAR(50), IN IsLoad BOOLEAN)
 BEGIN
     DROP TEMPORARY TABLE IF EXISTS MM_tmpGetMR;
@@ -118,8 +120,9 @@ BEGIN
            (SELECT IFNULL(SUM(f.QtyUM1), 0) FROM MM_tblOrderF f WHERE f.MRMRowID = i.MRowID AND f.FItemID = i.FItemID
                AND f.FColorID = i.FColorID AND f.FSizeID = i.FSizeID AND f.IsScrap = 0) AS QtyUM1MO, CAST(0 AS DECIMAL(18,4)) AS QtyUM1
       FROM MM_tblRequireItem i JOIN MM_tblRequire h ON h.MRowID = i.MRowID
-     WHERE (NOT IFNULL(IsLoad, 0) AND i.MRowID IN (SELECT l.MRowID FROM CZ_tblSelectedList l WHERE l.SessionID = SessionID))
-        OR (IFNULL(IsLoad, 0) AND (h.RequireID = SessionID OR i.MRowID IN (SELECT z.MRMRowID FROM CZ_tblItemList z WHERE z.SessionID = SessionID)))
+     WHERE ((NOT IFNULL(IsLoad, 0) AND i.MRowID IN (SELECT l.MRowID FROM CZ_tblSelectedList l WHERE l.SessionID = SessionID))
+            OR (IFNULL(IsLoad, 0) AND (h.RequireID = SessionID OR i.MRowID IN (SELECT z.MRMRowID FROM CZ_tblItemList z WHERE z.SessionID = SessionID))))
+       AND (IFNULL(StageID, '') IN ('', 'ZZZ') OR EXISTS (SELECT 1 FROM CL_tblItemList c WHERE c.ItemID = i.FItemID AND c.StageID = StageID))
      GROUP BY h.RequireID, h.RequireDate, i.MRowID, i.SOMRowID, i.MPMRowID, i.SODRowID, i.FItemID, i.FColorID, i.FSizeID, i.VerID, i.DateTime2;
     UPDATE MM_tmpGetMR g SET g.QtyUM1 = g.QtyUM1MR - g.QtyUM1MO;
     IF NOT IFNULL(IsLoad, 0) THEN

@@ -65,11 +65,14 @@ ALTER TABLE MM_tmpStatisticEmp ADD KEY (SessionID);
 
 DELIMITER //
 
+-- The documents with their period, names, quantity made and the numbers of the orders their lines record (MOID).
 CREATE PROCEDURE MM_spStatistic_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
     SET @MM_sql = CONCAT('SELECT M.* FROM (SELECT s.*, DATE_FORMAT(s.DocumentDate, ''%Y/%m'') AS PeriodID, ',
         'IFNULL(c.ObjectName1, '''') AS ObjectName1, IFNULL(e.MachineName1, '''') AS MachineName1, ',
-        '(SELECT IFNULL(SUM(i.QtyUM1), 0) FROM MM_tblStatisticItem i WHERE i.MRowID = s.MRowID AND i.IsScrap = 0) AS QtyUM1 ',
+        '(SELECT IFNULL(SUM(i.QtyUM1), 0) FROM MM_tblStatisticItem i WHERE i.MRowID = s.MRowID AND i.IsScrap = 0) AS QtyUM1, ',
+        '(SELECT IFNULL(GROUP_CONCAT(DISTINCT o.OrderID ORDER BY o.OrderID SEPARATOR '', ''), '''') FROM MM_tblStatisticItem i ',
+        'JOIN MM_tblOrder o ON o.MRowID = i.MOMRowID WHERE i.MRowID = s.MRowID) AS MOID ',
         'FROM MM_tblStatistic s LEFT JOIN CL_tblObjectList c ON c.ObjectID = s.ObjectID ',
         'LEFT JOIN EM_tblMachine e ON e.MachineID = s.MachineID) M ',
         IFNULL(`Where`, ''), ' ORDER BY M.DocumentDate, M.DocumentID');

@@ -221,8 +221,7 @@ Public Class MM_rptMOschd
                 .SqlText = "MM_rptMOschd"
                 .SqlParaClear()
                 .SqlParaAdd("@SessionID", ParaFR.SessionID)
-                ' Only Date2 is sent to the procedure. Date1 is used only to lay out the date
-                ' columns.
+                .SqlParaAdd("@Date1", ParaFR.Date1)
                 .SqlParaAdd("@Date2", ParaFR.Date2)
 
                 .SqlParaAdd("@SOID", ParaFR.SOID)

@@ -661,7 +661,6 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('MNR', 'OverOF', 'OverOF', N'OverOF', 90, 2, 2, 'N2', 5, 0, 1, 1, 1),
 ('MNR', 'ItemGrpID', 'ItemGrpID', N'ItemGrpID', 100, 4, 0, '', 6, 0, 0, 1, 1),
 ('MNR', 'ItemGrpName1', 'ItemGrpName1', N'ItemGrpName1', 200, 4, 0, '', 7, 0, 0, 1, 1),
-('MNR', 'Remark1', 'Remark1', N'Ghi chú', 200, 4, 0, '', 8, 0, 0, 1, 1),
 ('MNS', 'UMID2', 'UMID2', N'ĐVT 2', 100, 4, 0, '', 0, 0, 0, 1, 1),
 ('MNS', 'UMID1', 'UMID1', N'ĐVT 1', 100, 4, 0, '', 1, 0, 0, 1, 1),
 ('MNS', 'ScrapPer', 'ScrapPer', N'% hao hụt', 90, 2, 2, 'N2', 2, 0, 0, 1, 1),
@@ -787,10 +786,7 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('MWI', 'SizeID', 'SizeID', N'Cỡ', 100, 4, 0, '', 9, 0, 0, 1, 1),
 ('MWI', 'MOID', 'MOID', N'Lệnh SX', 100, 4, 0, '', 10, 0, 0, 1, 1),
 ('MWI', 'QtyUM1', 'QtyUM1', N'Số lượng 1', 90, 2, 2, 'N2', 11, 0, 1, 1, 1),
-('MWI', 'QtyUM2', 'QtyUM2', N'Số lượng 2', 90, 2, 2, 'N2', 12, 0, 1, 1, 1),
-('MWI', 'QtyOK', 'QtyOK', N'QtyOK', 90, 2, 2, 'N2', 13, 0, 1, 1, 1),
-('MWI', 'QtyNG', 'QtyNG', N'QtyNG', 90, 2, 2, 'N2', 14, 0, 1, 1, 1),
-('MWI', 'Remark1', 'Remark1', N'Ghi chú', 200, 4, 0, '', 15, 0, 0, 1, 1);
+('MWI', 'QtyUM2', 'QtyUM2', N'Số lượng 2', 90, 2, 2, 'N2', 12, 0, 1, 1, 1);
 
 -- The machine schedule's banded grids keep the machine (or the plan and order) in their fixed band.
 UPDATE AP_tblGridColu c SET c.IsFixed = 1
