@@ -437,6 +437,7 @@ Public Class MMTests
                                                        Session.Press(f, "btnSave")
                                                    End Sub)
         Session.Press(screen, "btnGrid")
+        Exec("DELETE FROM IM_tblEntryItem WHERE RowID = 'T38I11N'")
         Dim rows = Session.Find(Of GridView)(screen, "dgbGrid")
         Assert.Equal({Material & " 50", "T38N 7"}, Enumerable.Range(0, rows.RowCount).Where(Function(i) CStr(rows.GetRowCellValue(i, "DocumentID")) = "T38E-11").Select(Function(i) rows.GetRowCellValue(i, "ItemID") & " " & CDec(rows.GetRowCellValue(i, "QtyUM1")).ToString("0")).OrderBy(Function(l) l).ToArray())
     End Sub

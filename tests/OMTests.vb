@@ -286,16 +286,20 @@ Public Class OMTests
         Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date2 = Today
         Dim picker = Session.Find(Of Welvotro.AP.AP_ucPrintListed)(screen, "AP_ItemListed1")
         Dim box = Session.Find(Of DevExpress.XtraEditors.ButtonEdit)(picker, "txtID")
-        OnDialog(Of Welvotro.AP.AP_frmPrintList)(Sub(f)
-                                                     Session.Find(Of JS_FindBar)(f, "JS_FindBar1").Find()
-                                                     Dim list = Session.Find(Of JS_GridView)(f, "dgvList")
-                                                     For i = 0 To list.RowCount - 1
-                                                         If {Item, "T8OX"}.Contains(CStr(list.GetRowCellValue(i, "PrintID"))) Then list.CheckSelection.SelectRow(i, True)
-                                                     Next
-                                                     Session.Press(f, "btnSave")
-                                                 End Sub, Sub() box.PerformClick(box.Properties.Buttons(0)))
-        Assert.Equal("<Listed>", picker.Text)
-        Session.Press(screen, "btnGrid")
+        Try
+            OnDialog(Of Welvotro.AP.AP_frmPrintList)(Sub(f)
+                                                         Session.Find(Of JS_FindBar)(f, "JS_FindBar1").Find()
+                                                         Dim list = Session.Find(Of JS_GridView)(f, "dgvList")
+                                                         For i = 0 To list.RowCount - 1
+                                                             If {Item, "T8OX"}.Contains(CStr(list.GetRowCellValue(i, "PrintID"))) Then list.CheckSelection.SelectRow(i, True)
+                                                         Next
+                                                         Session.Press(f, "btnSave")
+                                                     End Sub, Sub() box.PerformClick(box.Properties.Buttons(0)))
+            Assert.Equal("<Listed>", picker.Text)
+            Session.Press(screen, "btnGrid")
+        Finally
+            Exec("DELETE FROM MM_tblOrderF WHERE RowID = 'T8OO1X'")
+        End Try
         Dim rows = Session.Find(Of GridView)(screen, "dgbGrid")
         Assert.Equal({"T8OF-1 T8OF", "T8OO-1 T8OF", "T8OO-1 T8OX"}, Enumerable.Range(0, rows.RowCount).Select(Function(i) rows.GetRowCellValue(i, "DocumentID") & " " & rows.GetRowCellValue(i, "FItemID")).Where(Function(l) l.StartsWith("T8O")).OrderBy(Function(l) l).ToArray())
     End Sub
