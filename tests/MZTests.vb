@@ -157,6 +157,47 @@ Public Class MZTests
         Assert.Equal({"0"}, Rows("SELECT CONCAT(ROUND(SUM(CostAmt)), '') FROM IM_tblEntryItem WHERE MRowID = 'T9ZE'"))
     End Sub
 
+    ' MZ92 from its menu: J9Z's 1200 of materials in 2026/05 go to 10 T9ZP and 30 T9ZQ by the basis picked for 621: by quantity in
+    ' unit 1 300 and 900; by the norm price of 621 (10 and 5 a unit, MZ12) 100 : 150, so 480 and 720.
+    <Fact>
+    Public Sub RealCost_Allocates621ByTheBasisPickedOnTheScreen()
+        Clear()
+        Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1) VALUES ('T9ZQ', 'Quần thử')")
+        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('T9Z54', 'Dở dang thử', 8)")
+        JS_dtAcct = Nothing
+        Exec("DELETE FROM MZ_tblInputUnitItem WHERE ItemID = 'T9ZQ'")
+        Exec("INSERT INTO MZ_tblInputUnit (MRowID, PeriodID, Memo1) VALUES ('T9ZU', '2026/05', 'T9Z')")
+        Exec("INSERT INTO MZ_tblInputUnitItem (MRowID, ItemID, CostAmt1, CostAmt2, CostAmt7) VALUES ('T9ZU', '" & Product & "', 10, 5, 2), ('T9ZU', 'T9ZQ', 5, 0, 0)")
+        Exec("REPLACE INTO GA_tblEntry (MRowID, DocumentDate, TransID, BranchID) VALUES ('T9ZR', '2026-05-20', 'II', '" & JS_BranchID & "'), ('T9ZW', '2026-05-05', 'GA', '" & JS_BranchID & "')")
+        Exec("REPLACE INTO IM_tblEntryItem (RowID, MRowID, ItemID, JobID, QtyUM1, IsInput) VALUES ('T9ZR1', 'T9ZR', '" & Product & "', 'J9Z', 10, 1), ('T9ZR2', 'T9ZR', 'T9ZQ', 'J9Z', 30, 1)")
+        Exec("REPLACE INTO GA_tblEntryDetail (RowID, MRowID, AccountID, Debit, JobID) VALUES ('T9ZW1', 'T9ZW', '6211', 1200, 'J9Z')")
+        For Each basis In {3, 2}
+            Dim failed As Exception = Nothing
+            Dim timer As New Timer With {.Interval = 100}
+            AddHandler timer.Tick, Sub()
+                                       Dim f = Application.OpenForms.OfType(Of MZ_frmRealCost).FirstOrDefault(Function(x) x.Modal)
+                                       If f Is Nothing Then Return
+                                       timer.Stop()
+                                       Try
+                                           Dim dates = Session.Find(Of Object)(f, "AP_PeriodDate1")
+                                           CallByName(dates, "Date1", CallType.Let, #5/1/2026#)
+                                           CallByName(dates, "Date2", CallType.Let, #5/31/2026#)
+                                           Session.Enter(f, "optAllo1", CByte(basis))
+                                           Session.Press(Session.Find(Of Control)(f, "JS_PrintBar1"), "btnPrint")
+                                       Catch ex As Exception
+                                           failed = ex
+                                       End Try
+                                       f.DialogResult = DialogResult.Cancel
+                                   End Sub
+            timer.Start()
+            If Not Application.OpenForms.OfType(Of frmMain).Any() Then Call New frmMain().Show()
+            Welvotro.AP.AP_Menu.MenuMdi(New JS_MenuAllow With {.MenuID = "MZ92"})
+            timer.Dispose()
+            If failed IsNot Nothing Then Throw failed
+            Assert.Equal(If(basis = 3, {"T9ZR1 300", "T9ZR2 900"}, {"T9ZR1 480", "T9ZR2 720"}), Rows("SELECT CONCAT(RowID, ' ', ROUND(CostAmt)) FROM IM_tblEntryItem WHERE MRowID = 'T9ZR' ORDER BY RowID"))
+        Next
+    End Sub
+
     ' MZ94: J9Z's 900 of materials and 300 of overhead in 2026/10 move to 1541 in one entry; a second run replaces it.
     <Fact>
     Public Sub Ending_MovesTheCentresCostsToUnfinishedAndARerunReplacesTheEntry()
