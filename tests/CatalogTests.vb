@@ -665,6 +665,23 @@ Public Class CatalogTests
         End Try
     End Sub
 
+    ' CLI's unit-1 dialog: cement kept in kg, a bag 50 kg (1 kg = 0.02 bag), moved to tonnes (1 kg = 0.001 t): a tonne is 20 bags
+    ' and 1000 kg, so a bag still weighs 50 kg.
+    <Fact>
+    Public Sub ItemList_UnitOneChangeKeepsTheSizeOfTheOtherUnits()
+        Exec("INSERT IGNORE INTO CL_tblItemUM (UMID, UMName1) VALUES ('T9KG', 'Kg'), ('T9TAN', 'Tấn'), ('T9BAO', 'Bao')")
+        Exec("REPLACE INTO CL_tblItemList (ItemID, ItemName1, UMID, UMID1, UMID2, UMID3, Factor, Factor1, Factor3) VALUES ('T9XM', 'Xi măng', 'T9KG', 'T9KG', 'T9BAO', 'T9KG', 1, 0.02, 1)")
+        Dim screen = OpenOn("CLI", "ItemID", "T9XM")
+        Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabList").SelectedTabPage = Session.Find(Of DevExpress.XtraTab.XtraTabPage)(screen, "pageItem")
+        OnDialog(Of CL_frmItemListUM)(Sub(f)
+                                          Session.Enter(f, "cmbUMID", "T9TAN")
+                                          Session.Enter(f, "nudFactor", 0.001D)
+                                          Session.Press(Session.Find(Of Control)(f, "JS_ActionBar1"), "btnSave")
+                                      End Sub,
+                                      Sub() OnDialog(Of Welvotro.AP.AP_frmConfirmAlert)(Sub(c) c.DialogResult = DialogResult.OK, Sub() Session.Press(screen, "btnUM1")))
+        Assert.Equal({"T9TAN 20.00 1000.00 1000.00"}, Lines("SELECT CONCAT(UMID1, ' ', ROUND(Factor1, 2), ' ', ROUND(Factor, 2), ' ', ROUND(Factor3, 2)) FROM CL_tblItemList WHERE ItemID = 'T9XM'"))
+    End Sub
+
     <Fact>
     Public Sub StoreList_ClearsTheLinesPlacesOnlyWhenTheStoreKeepsNone()
         Parents()

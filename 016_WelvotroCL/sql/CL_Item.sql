@@ -656,10 +656,15 @@ BEGIN
     SELECT t.UMID1, t.UMID2, t.Factor1, t.Factor1 AS Factor2 FROM CL_tblItemList t WHERE t.ItemID = ItemID;
 END //
 
+-- Unit 1 becomes UMID, one old unit making Factor new ones: the factors of the other units (so many of them to one unit 1) are
+-- divided by it, so that each keeps its size.
 CREATE PROCEDURE CL_spItemList_UM1(IN ItemID VARCHAR(50), IN UMID VARCHAR(50), IN Factor DECIMAL(18,4))
 BEGIN
-    UPDATE CL_tblItemList t SET t.UMID1 = UMID WHERE t.ItemID = ItemID;
-    SELECT t.UMID1, t.UMID2, t.UMID3, t.Factor1, t.Factor3 FROM CL_tblItemList t WHERE t.ItemID = ItemID;
+    UPDATE CL_tblItemList t
+       SET t.UMID1 = UMID, t.Factor = t.Factor / IFNULL(NULLIF(Factor, 0), 1), t.Factor1 = t.Factor1 / IFNULL(NULLIF(Factor, 0), 1),
+           t.Factor3 = t.Factor3 / IFNULL(NULLIF(Factor, 0), 1)
+     WHERE t.ItemID = ItemID;
+    SELECT t.UMID1, t.UMID2, t.UMID3, t.Factor1, t.Factor3, t.Factor FROM CL_tblItemList t WHERE t.ItemID = ItemID;
 END //
 
 CREATE PROCEDURE CL_spItemList_UM2(IN ItemID VARCHAR(50), IN UMID VARCHAR(50), IN Factor1 DECIMAL(18,4))

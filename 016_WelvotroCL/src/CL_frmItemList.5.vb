@@ -398,13 +398,14 @@ Partial Public Class CL_frmItemList
             .Factor = 1,
             .iUMID = 1
         }
-        ' The dialog returns all three units and both factors in row 0 of its table. They are
+        ' The dialog returns all three units and the factors in row 0 of its table. They are
         ' copied back and the conversion text is rebuilt.
         If frm.ShowDialog() = DialogResult.OK Then
             Dim dt As DataTable = frm.Data
             cmbUMID1.Text = dt.Rows(0)("UMID1")
             cmbUMID2.Text = dt.Rows(0)("UMID2")
             cmbUMID3.Text = dt.Rows(0)("UMID3")
+            nudFactor.Value = dt.Rows(0)("Factor")
             nudFactor1.Value = dt.Rows(0)("Factor1")
             nudFactor3.Value = dt.Rows(0)("Factor3")
             FactorText()
