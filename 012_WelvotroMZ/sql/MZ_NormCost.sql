@@ -27,7 +27,8 @@ DELIMITER //
 CREATE FUNCTION MZ_fnNormPrice(pItemID VARCHAR(50), pColorID VARCHAR(50), pSizeID VARCHAR(50), pPeriodID VARCHAR(10),
     pBranchID VARCHAR(10), iCost TINYINT) RETURNS DECIMAL(18,4)
     READS SQL DATA
-    RETURN IFNULL((SELECT CASE iCost WHEN 1 THEN x.CostAmt1 WHEN 2 THEN x.CostAmt2 WHEN 7 THEN x.CostAmt7 ELSE x.CostAmt1 + x.CostAmt2 + x.CostAmt7 END
+    RETURN IFNULL((SELECT CASE iCost WHEN 1 THEN x.CostAmt1 WHEN 2 THEN x.CostAmt2 WHEN 7 THEN x.CostAmt7
+                          ELSE x.CostAmt1 + x.CostAmt2 + x.CostAmt7 END
                      FROM MZ_tblInputUnitItem x JOIN MZ_tblInputUnit h ON h.MRowID = x.MRowID
                     WHERE x.ItemID = pItemID AND x.ColorID IN ('', IFNULL(pColorID, '')) AND x.SizeID IN ('', IFNULL(pSizeID, ''))
                       AND h.PeriodID <= pPeriodID AND (IFNULL(pBranchID, '') = '' OR h.BranchID IN ('', pBranchID))

@@ -150,7 +150,8 @@ BEGIN
     SELECT g.ItemID, IFNULL(c.ItemName1, '') AS ItemName1, g.ColorID, g.SizeID, IFNULL(c.UMID1, '') AS UMName1,
            g.QA AS QtyUMA, g.QD + g.QC - g.QA AS QtyUMB, g.QD AS QtyUMC, g.QC AS QtyUMD,
            g.A AS CostAmtA, g.D + g.C - g.A AS CostAmtB, g.D AS CostAmtC, g.C AS CostAmtD
-      FROM (SELECT e.ItemID, e.ColorID, e.SizeID, SUM(IF(e.Kind = 'A', e.Qty, 0)) AS QA, SUM(IF(e.Kind = 'C', e.Qty, 0)) AS QC, SUM(IF(e.Kind = 'D', e.Qty, 0)) AS QD,
+      FROM (SELECT e.ItemID, e.ColorID, e.SizeID, SUM(IF(e.Kind = 'A', e.Qty, 0)) AS QA, SUM(IF(e.Kind = 'C', e.Qty, 0)) AS QC,
+                   SUM(IF(e.Kind = 'D', e.Qty, 0)) AS QD,
                    SUM(IF(e.Kind = 'A', e.Amt1 + e.Amt2 + e.Amt7, 0)) AS A, SUM(IF(e.Kind = 'C', e.Amt1 + e.Amt2 + e.Amt7, 0)) AS C,
                    SUM(IF(e.Kind = 'D', e.Amt1 + e.Amt2 + e.Amt7, 0)) AS D
               FROM MZ_tmpEl e WHERE e.Kind IN ('A', 'C', 'D') GROUP BY e.ItemID, e.ColorID, e.SizeID) g
@@ -232,7 +233,8 @@ BEGIN
     CALL MZ_spReport_Elems(SessionID, PeriodID, PeriodID, ItemGrpID, ItemID, ColorID, SizeID, iData);
     DROP TEMPORARY TABLE IF EXISTS MZ_tmpOut;
     SET @MZ_sql = CONCAT('CREATE TEMPORARY TABLE MZ_tmpOut AS SELECT r.*, IFNULL((SELECT SUM(CASE r.iCost WHEN 1 THEN e.Amt1 WHEN 2 ',
-        'THEN e.Amt2 ELSE e.Amt7 END) FROM MZ_tmpEl e WHERE e.Kind = ''N'' AND e.ItemID = r.ItemID AND e.ColorID = r.ColorID AND e.SizeID = r.SizeID), 0) AS CostAmtN FROM `z',
+        'THEN e.Amt2 ELSE e.Amt7 END) FROM MZ_tmpEl e WHERE e.Kind = ''N'' AND e.ItemID = r.ItemID AND e.ColorID = r.ColorID ',
+        'AND e.SizeID = r.SizeID), 0) AS CostAmtN FROM `z',
         REPLACE(CONCAT(IFNULL(OutputName, ''), '_MZ_tmpRealCard1'), '`', '``'), '` r');
     PREPARE MZ_stmt FROM @MZ_sql; EXECUTE MZ_stmt; DEALLOCATE PREPARE MZ_stmt;
     CALL MZ_spReport_Output(OutputName, 'FullCard', IsReturn);
