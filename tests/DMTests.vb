@@ -350,6 +350,68 @@ Public Class DMTests
         screen.Close()
     End Sub
 
+    ' A receivable document RefID of T7O on 131T7, of staff, due in Days days: a sale of Amount today.
+    Private Shared Sub Sale(refID As String, staff As String, days As Integer, amount As Decimal)
+        Exec("INSERT INTO DM_tblDebtList (DebtID, RefID, DebtDate, DueDate, DebtAcctID, DebtObjID, StaffID, BranchID) VALUES ('" & refID & "', '" & refID &
+             "', CURDATE(), CURDATE() + INTERVAL " & days & " DAY, '131T7', 'T7O', '" & staff & "', '" & JS_BranchID & "')")
+        Exec("INSERT INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, TransID, BranchID) VALUES ('" & refID & "', '" & refID & "', CURDATE(), 'SI', '" & JS_BranchID & "')")
+        Exec("INSERT INTO GA_tblEntryDetail (RowID, MRowID, AccountID, Debit, OrglAmt, OrglID, DebtObjID, DebtID, iRow) VALUES ('" & refID & "', '" & refID &
+             "', '131T7', " & amount & ", " & amount & ", 'VND', 'T7O', '" & refID & "', 1)")
+    End Sub
+
+    ' DM18 on 131T7 up to a week ahead.
+    Private Shared Function Schedule() As Form
+        Dim screen = Session.Open("DM18")
+        Session.Find(Of AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date2 = Today.AddDays(7)
+        Session.Find(Of AP_ucPrintListed)(screen, "AP_AcctListed1").Text = "131T7"
+        Return screen
+    End Function
+
+    ' DM18 with two staff picked in its staff list shows the documents of those two, not the third's.
+    <Fact>
+    Public Sub ScheduleShowsTheTwoStaffPicked()
+        Clear()
+        Exec("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, IsEmployee) VALUES ('T7P', 'Nhân viên thử', 1), ('T7Q', 'Nhân viên khác', 1)")
+        Sale("T7D1", "T7O", 2, 100) : Sale("T7D2", "T7P", 2, 200) : Sale("T7D3", "T7Q", 2, 300)
+        Dim screen = Schedule()
+        Dim picker = Session.Find(Of AP_ucPrintListed)(screen, "AP_StaffList1")
+        Dim box = Session.Find(Of DevExpress.XtraEditors.ButtonEdit)(picker, "txtID")
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   Dim f = Application.OpenForms.OfType(Of AP_frmPrintList).FirstOrDefault()
+                                   If f Is Nothing OrElse Not f.Visible Then Return
+                                   timer.Stop()
+                                   Session.Find(Of JS_FindBar)(f, "JS_FindBar1").Find()
+                                   Dim list = Session.Find(Of JS_GridView)(f, "dgvList")
+                                   For i = 0 To list.RowCount - 1
+                                       If {"T7O", "T7P"}.Contains(CStr(list.GetRowCellValue(i, "PrintID"))) Then list.CheckSelection.SelectRow(i, True)
+                                   Next
+                                   Session.Press(f, "btnSave")
+                               End Sub
+        timer.Start()
+        box.PerformClick(box.Properties.Buttons(0))
+        timer.Dispose()
+        Assert.Equal("<Listed>", picker.Text)
+        Session.Press(screen, "btnGrid")
+        Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
+        Assert.Equal({"T7D1", "T7D2"}, Enumerable.Range(0, grid.RowCount).Select(Function(i) CStr(grid.GetRowCellValue(i, "RefID"))).OrderBy(Function(r) r).ToArray())
+        screen.Close()
+    End Sub
+
+    ' DM18's day columns show each document's balance under its due day, and nothing under the other's.
+    <Fact>
+    Public Sub ScheduleDayColumnsShowEachDebtUnderItsDueDay()
+        Clear()
+        Sale("T7D1", "T7O", 2, 100) : Sale("T7D2", "T7O", 5, 200)
+        Dim screen = Schedule()
+        Session.Press(screen, "btnGrid")
+        Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
+        Dim day2 = Today.AddDays(2).ToString("yyyyMMdd"), day5 = Today.AddDays(5).ToString("yyyyMMdd")
+        Assert.Equal({"T7D1 100 0", "T7D2 0 200"}, Enumerable.Range(0, grid.RowCount).Select(Function(i) grid.GetRowCellValue(i, "RefID") & " " &
+            CDec(grid.GetRowCellValue(i, day2)).ToString("0") & " " & CDec(grid.GetRowCellValue(i, day5)).ToString("0")).ToArray())
+        screen.Close()
+    End Sub
+
     ' A double-click on a document of DM15 (debt by staff) opens that document's ledger (DM12) on it: the 10 days' payment.
     <Fact>
     Public Sub DebtByStaffOpensTheDocumentsLedger()

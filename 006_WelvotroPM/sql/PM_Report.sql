@@ -15,8 +15,38 @@ BEGIN
     RETURN Value LIKE REPLACE(Filter, '*', '%');
 END //
 
+-- Whether a branch passes the branch picker (ADB), which the screens send by SessionID alone: the branches typed or picked, none (or
+-- an empty box) every branch.
+CREATE FUNCTION PM_fnBranch(SessionID VARCHAR(50), BranchID VARCHAR(10)) RETURNS BOOLEAN
+    READS SQL DATA
+BEGIN
+    RETURN NOT EXISTS (SELECT 1 FROM CZ_tblPrintListed p WHERE p.SessionID = SessionID AND p.ListID = 'ADB' AND p.PrintID NOT IN ('', '<Listed>'))
+        OR EXISTS (SELECT 1 FROM CZ_tblPrintListed p WHERE p.SessionID = SessionID AND p.ListID = 'ADB'
+                      AND IFNULL(BranchID, '') LIKE REPLACE(p.PrintID, '*', '%'));
+END //
+
+-- Adds to the session table Tbl a column a day from Date1 to Date2, named yyyyMMdd as the screens' day columns
+-- (JS_BandLayout.DateColAdd) read them: each row's AmtCol under its day DateCol, Date1's column also taking the rows dated before it.
+CREATE PROCEDURE PM_spReport_Days(IN Tbl VARCHAR(64), IN DateCol VARCHAR(64), IN AmtCol VARCHAR(64), IN Date1 DATE, IN Date2 DATE)
+BEGIN
+    DECLARE d DATE DEFAULT Date1;
+    DECLARE vAdd TEXT DEFAULT '';
+    DECLARE vSet TEXT DEFAULT '';
+    WHILE d <= Date2 AND DATEDIFF(d, Date1) < 400 DO
+        SET vAdd = CONCAT(vAdd, ', ADD `', DATE_FORMAT(d, '%Y%m%d'), '` DECIMAL(18,4) NOT NULL DEFAULT 0');
+        SET vSet = CONCAT(vSet, ', t.`', DATE_FORMAT(d, '%Y%m%d'), '` = IF(DATE(t.', DateCol, IF(d = Date1, ') <= ''', ') = '''), d, ''', t.', AmtCol, ', 0)');
+        SET d = d + INTERVAL 1 DAY;
+    END WHILE;
+    IF vAdd <> '' THEN
+        SET @PM_sql = CONCAT('ALTER TABLE ', Tbl, SUBSTRING(vAdd, 2));
+        PREPARE PM_stmt FROM @PM_sql; EXECUTE PM_stmt; DEALLOCATE PREPARE PM_stmt;
+        SET @PM_sql = CONCAT('UPDATE ', Tbl, ' t SET', SUBSTRING(vSet, 2));
+        PREPARE PM_stmt FROM @PM_sql; EXECUTE PM_stmt; DEALLOCATE PREPARE PM_stmt;
+    END IF;
+END //
+
 -- PM_tmpLine: the lines of the receipts and returns of TransIDs ('PI', 'PT' or 'PI,PT') dated Date1..Date2 that the filters take;
--- iObject 2 takes domestic vendors' documents only, 3 imports only; the branches picked (ADB) when IsBranch.
+-- iObject 2 takes domestic vendors' documents only, 3 imports only; the branches picked (ADB, PM_fnBranch).
 CREATE PROCEDURE PM_spReport_Lines(IN SessionID VARCHAR(50), IN TransIDs VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN IvmAcctID VARCHAR(250),
     IN ObjectID VARCHAR(250), IN StoreID VARCHAR(250), IN ItemGrpID VARCHAR(250), IN ItemID VARCHAR(250), IN ColorID VARCHAR(250),
     IN SizeID VARCHAR(250), IN iData TINYINT, IN iObject TINYINT, IN IsBranch BOOLEAN, IN CreatorID VARCHAR(250))
@@ -37,8 +67,7 @@ BEGIN
       LEFT JOIN PM_tblOrder p ON p.MRowID = i.POMRowID
      WHERE FIND_IN_SET(e.TransID, TransIDs) AND e.DocumentDate BETWEEN Date1 AND Date2 AND e.iData IN (1, IFNULL(iData, e.iData))
        AND (IFNULL(iObject, 1) NOT IN (2, 3) OR r.IsImport = (iObject = 3))
-       AND (NOT IFNULL(IsBranch, 0) OR PM_fnPick(SessionID, 'ADB', '<Listed>', e.BranchID)
-            OR NOT EXISTS (SELECT 1 FROM CZ_tblPrintListed k WHERE k.SessionID = SessionID AND k.ListID = 'ADB'))
+       AND PM_fnBranch(SessionID, e.BranchID)
        AND PM_fnPick(SessionID, 'CLA', IvmAcctID, i.IvmAcctID) AND PM_fnPick(SessionID, 'CLO', ObjectID, e.ObjectID)
        AND PM_fnPick(SessionID, 'CLS', StoreID, i.StoreID) AND PM_fnPick(SessionID, 'CLIG', ItemGrpID, IFNULL(c.ItemGrpID, ''))
        AND PM_fnPick(SessionID, 'CLI', ItemID, i.ItemID) AND PM_fnPick(SessionID, 'CLIC', ColorID, i.ColorID)

@@ -2,10 +2,20 @@
 -- for the document reports, from the debt documents (DM_tblDebtList) that the lines carry in DebtID; each writes its rows as
 -- z<OutputName>_DM_tmp<Name>1 (print) and 2 (pivot) and returns them. The common filters: AccountID '', '%' all, '<Listed>' the
 -- accounts picked under SessionID (ListID CLA), else the accounts under it, and always within ListID ('1%' receivable, '3%'
--- payable); ObjGrpID and ObjectID the same ('<Listed>': CLOG, CLO); iData 0 every data set; IsBranch (a print grouping by branch)
--- leaves the rows as they are.
+-- payable); ObjGrpID and ObjectID the same ('<Listed>': CLOG, CLO); iData 0 every data set; the branches typed or picked in the
+-- branch picker (ADB) under SessionID, none every branch; IsBranch (a print grouping by branch) leaves the rows as they are.
 
 DELIMITER //
+
+-- Whether a value passes a report picker's filter, as PM_fnPick reads it ('' or '%' all, '<Listed>' the codes picked under SessionID for
+-- the list, else LIKE), an account with its sub-accounts; the branch picker (ADB), sent by SessionID alone, as PM_fnBranch reads it.
+CREATE FUNCTION DM_fnIn(pSessionID VARCHAR(50), pListID VARCHAR(20), pValue VARCHAR(50), pFilter VARCHAR(50)) RETURNS BOOLEAN
+    READS SQL DATA
+BEGIN
+    IF pListID = 'ADB' THEN RETURN PM_fnBranch(pSessionID, pValue); END IF;
+    RETURN PM_fnPick(pSessionID, pListID, IF(pListID = 'CLA' AND IFNULL(pFilter, '') NOT IN ('', '%', '<Listed>'), CONCAT(pFilter, '%'), pFilter),
+                     IFNULL(pValue, ''));
+END //
 
 -- The lines up to Date2 on debt accounts (iAccount 3) that pass the filters, in the session table DM_tmpLine; the line's object is its debt object, else the
 -- voucher's; a VND line's original amount is its VND amount, as DM_spDebtBal_Calc1 reads it.
@@ -27,7 +37,7 @@ BEGIN
       FROM GA_tblEntry e JOIN GA_tblEntryDetail d ON d.MRowID = e.MRowID AND d.SessionID = ''
       JOIN CL_tblAccountList c ON c.AccountID = d.AccountID AND c.iAccount = 3
       LEFT JOIN CL_tblObjectList b ON b.ObjectID = IF(d.DebtObjID = '', e.ObjectID, d.DebtObjID)
-     WHERE e.DocumentDate <= Date2 AND (IFNULL(iData, 0) = 0 OR e.iData = iData)
+     WHERE e.DocumentDate <= Date2 AND (IFNULL(iData, 0) = 0 OR e.iData = iData) AND DM_fnIn(SessionID, 'ADB', e.BranchID, '')
        AND d.AccountID LIKE vAcct AND d.AccountID LIKE IFNULL(NULLIF(ListID, ''), '%')
        AND (IFNULL(AccountID, '') <> '<Listed>' OR d.AccountID IN
             (SELECT p.PrintID FROM CZ_tblPrintListed p WHERE p.SessionID = SessionID AND p.ListID = 'CLA'))
@@ -233,8 +243,8 @@ BEGIN
     CALL DM_spReport_Output(OutputName, 'ConfirmBal', IsReturn);
 END //
 
--- Each credit contract (DM_tblCredit) of AccountID and bank ObjectID ('', '%' or '<Listed>': all, else the accounts under it / that
--- bank): the currency owed on the documents that carry it before Date1 (OrglOpen, credit positive), repaid (OrglDeb) and drawn
+-- Each credit contract (DM_tblCredit) of AccountID and bank ObjectID (as DM_fnIn reads them: CLA, CLO): the currency owed on the
+-- documents that carry it before Date1 (OrglOpen, credit positive; the lines of the branches picked), repaid (OrglDeb) and drawn
 -- (OrglCrd) in Date1..Date2, owed at Date2 (OrglClose), and what is left of the contract's amount (OrglRemain).
 CREATE PROCEDURE DM_rpt51Credit(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN AccountID VARCHAR(50), IN ObjectID VARCHAR(50),
     IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
@@ -253,9 +263,8 @@ BEGIN
                    FROM DM_tblDebtList l
                    JOIN GA_tblEntryDetail d ON d.DebtID = l.DebtID AND d.SessionID = '' AND d.MRowID <> ''
                    JOIN GA_tblEntry e ON e.MRowID = d.MRowID AND e.DocumentDate <= Date2
-                  WHERE l.CreditID <> '' GROUP BY l.CreditID) t ON t.CreditID = c.CreditID
-     WHERE (IFNULL(AccountID, '') IN ('', '%', '<Listed>') OR c.AcctID LIKE CONCAT(AccountID, '%'))
-       AND (IFNULL(ObjectID, '') IN ('', '%', '<Listed>') OR c.BankID = ObjectID)
+                  WHERE l.CreditID <> '' AND DM_fnIn(SessionID, 'ADB', e.BranchID, '') GROUP BY l.CreditID) t ON t.CreditID = c.CreditID
+     WHERE DM_fnIn(SessionID, 'CLA', c.AcctID, AccountID) AND DM_fnIn(SessionID, 'CLO', c.BankID, ObjectID)
      ORDER BY c.AcctID, c.BankID, c.CreditID;
     CALL DM_spReport_Output(OutputName, '51Credit', IsReturn);
 END //
@@ -284,14 +293,14 @@ BEGIN
       LEFT JOIN CL_tblObjectList o ON o.ObjectID = l.DebtObjID
       LEFT JOIN CL_tblObjectList s ON s.ObjectID = l.StaffID
      WHERE (t.Bal <> 0 OR t.OBal <> 0)
-       AND (IFNULL(StaffID, '') IN ('', '%') OR l.StaffID = StaffID OR (StaffID = '<Listed>' AND l.StaffID IN
-            (SELECT p.PrintID FROM CZ_tblPrintListed p WHERE p.SessionID = SessionID AND p.ListID = 'CLOS')))
+       AND DM_fnIn(SessionID, 'CLOS', l.StaffID, StaffID)
      ORDER BY l.StaffID, l.DebtObjID, IFNULL(l.DueDate, l.DebtDate), l.RefID;
     CALL DM_spReport_Output(OutputName, 'DebtStaff', IsReturn);
 END //
 
 -- The payment appointments of the documents with a balance at Date2 on the accounts of ListID (Sign 1 receivable, -1 payable): the
--- promised date (DM_tblDebtPrm; none: the due date); iFilter 2 only the documents whose balance is on their account's own side.
+-- promised date (DM_tblDebtPrm; none: the due date); iFilter 2 only the documents whose balance is on their account's own side. The
+-- schedules' day columns, yesterday's (overdue) to Date2, hold each balance under its promised date (PM_spReport_Days).
 CREATE PROCEDURE DM_spReport_Schd(IN SessionID VARCHAR(50), IN Date2 DATE, IN AccountID VARCHAR(50), IN ObjGrpID VARCHAR(50),
     IN ObjectID VARCHAR(50), IN StaffID VARCHAR(50), IN iData TINYINT, IN iFilter TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN,
     IN OutputName VARCHAR(100), IN ListID VARCHAR(20), IN Name VARCHAR(20))
@@ -309,8 +318,9 @@ BEGIN
       LEFT JOIN DM_tblDebtPrm p ON p.DebtID = l.DebtID
       LEFT JOIN CL_tblObjectList o ON o.ObjectID = l.DebtObjID
      WHERE (t.Bal <> 0 OR t.OBal <> 0) AND (IFNULL(iFilter, 1) <> 2 OR t.Bal > 0)
-       AND (IFNULL(StaffID, '') IN ('', '%') OR l.StaffID = StaffID)
+       AND DM_fnIn(SessionID, 'CLOS', l.StaffID, StaffID)
      ORDER BY IFNULL(p.PrmDate, IFNULL(l.DueDate, l.DebtDate)), l.RefID;
+    IF Name <> '30Appro' THEN CALL PM_spReport_Days('DM_tmpOut', 'PrmDate', 'BaseBal', CURDATE() - INTERVAL 1 DAY, Date2); END IF;
     CALL DM_spReport_Output(OutputName, Name, IsReturn);
 END //
 
@@ -391,8 +401,8 @@ BEGIN
     CALL DM_spReport_Compared(SessionID, Date1, Date2, AccountID, ObjGrpID, ObjectID, iData, IsBranch, IsReturn, iReport, SignID, OutputName, '%', 'DMCompared');
 END //
 
--- The interest lines (DM_tblInterestDetail) of the interest runs ending in Date1..Date2 on AccountID ('' or '%': all, else the accounts
--- under it) and the documents of ObjectID ('' or '%': all); written as z<OutputName>_DM_tmp52Interest, which the pivot reads.
+-- The interest lines (DM_tblInterestDetail) of the interest runs ending in Date1..Date2 of the branches picked, on AccountID and the
+-- documents of ObjectID (as DM_fnIn reads them: CLA, CLO); written as z<OutputName>_DM_tmp52Interest, which the pivot reads.
 CREATE PROCEDURE DM_rpt52Interest(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN AccountID VARCHAR(50), IN ObjectID VARCHAR(50),
     IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
@@ -407,9 +417,8 @@ BEGIN
       JOIN DM_tblInterestDetail d ON d.MRowID = i.MRowID
       LEFT JOIN DM_tblDebtList l ON l.DebtID = d.DebtID
       LEFT JOIN CL_tblObjectList o ON o.ObjectID = l.DebtObjID
-     WHERE i.Date2 BETWEEN Date1 AND Date2
-       AND (IFNULL(AccountID, '') IN ('', '%', '<Listed>') OR i.DebtAcctID LIKE CONCAT(AccountID, '%'))
-       AND (IFNULL(ObjectID, '') IN ('', '%', '<Listed>') OR l.DebtObjID = ObjectID)
+     WHERE i.Date2 BETWEEN Date1 AND Date2 AND DM_fnIn(SessionID, 'ADB', i.BranchID, '')
+       AND DM_fnIn(SessionID, 'CLA', i.DebtAcctID, AccountID) AND DM_fnIn(SessionID, 'CLO', l.DebtObjID, ObjectID)
      ORDER BY i.DebtAcctID, l.DebtObjID, l.RefID, d.Date1;
     SET @DM_sql = CONCAT('CREATE TABLE ', @DM_tbl, ' AS SELECT o.* FROM DM_tmpOut o');
     PREPARE DM_stmt FROM @DM_sql; EXECUTE DM_stmt; DEALLOCATE PREPARE DM_stmt;
