@@ -453,6 +453,33 @@ Public Class PMTests
         OnDialog(Of Welvotro.CL.CL_frmObjectBank)(Sub(f) Session.Press(f, "btnOK"), Sub() Click(reopened, "btnBank"))
         Assert.Equal({"T9MB"}, Rows("SELECT BankRowID FROM PM_tblOrder WHERE ObjectID = '" & Vendor & "'"))
     End Sub
+    ' PO's "Lấy dữ liệu từ phiếu khác" with another data set (TCS, the database <this one>_src) picked brings the lines of that data
+    ' set's order T9MS-1, which this database lacks.
+    <Fact>
+    Public Sub Order_CopiesAVouchersLinesFromAnotherDataSet()
+        Clear()
+        Dim src = "`" & JS_SVR.Svr.DataName & "_src`."
+        Exec("CREATE DATABASE IF NOT EXISTS `" & JS_SVR.Svr.DataName & "_src`")
+        Exec("INSERT IGNORE INTO CS_tblDataList (DataID, DataName, SchemaName) VALUES ('TCS', 'Công ty nguồn', '" & JS_SVR.Svr.DataName & "_src')")
+        For Each t In {"PM_tblOrder", "PM_tblOrderItem"}
+            Exec("CREATE TABLE IF NOT EXISTS " & src & t & " LIKE " & t)
+            Exec("DELETE FROM " & src & t & " WHERE MRowID = 'T9MS'")
+        Next
+        Exec("INSERT INTO " & src & "PM_tblOrder (MRowID, OrderID, OrderDate, ObjectID) VALUES ('T9MS', 'T9MS-1', CURDATE(), '" & Vendor & "')")
+        Exec("INSERT INTO " & src & "PM_tblOrderItem (RowID, MRowID, ItemID, StoreID, UMID, QtyUM, QtyUM1) VALUES ('T9MS1', 'T9MS', '" & Item & "', '" & Store & "', 'KG', 7, 7)")
+        Dim screen = Session.Open("PO")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "slkObjectID", Vendor)
+        OnDialog(Of Welvotro.AP.AP_frmItemInherit)(Sub(f)
+                                                       Session.Enter(f, "cmbDataID", "TCS")
+                                                       Session.Enter(f, "txtEntryID", "T9MS-1")
+                                                       Session.Press(f, "btnPrint")
+                                                   End Sub, Sub() Click(screen, "btnGet"))
+        Dim lines = Session.Find(Of GridView)(screen, "dgbItem")
+        Assert.Equal({Item & " 7"}, Enumerable.Range(0, lines.RowCount).Where(Function(i) CStr(lines.GetRowCellValue(i, "ItemID")) <> "").
+            Select(Function(i) lines.GetRowCellValue(i, "ItemID") & " " & CDec(lines.GetRowCellValue(i, "QtyUM")).ToString("0")).ToArray())
+    End Sub
+
     ' A request entered on its screen saves its line under the next number and reopens in the list.
     <Fact>
     Public Sub Request_SavesItsLineAndReopens()

@@ -1,17 +1,27 @@
 -- Lines that PM's entry screens take over whole: another document's lines (the "inherit" tool, *_IHR: the document numbered or keyed
--- EntryID in this data set, DataID) as new lines, and the lines of an Excel sheet that AP_ImportExcel saved as
+-- EntryID in data set DataID: '' this database, else the one CS_fnDataBase names) as new lines, and the lines of an Excel sheet that AP_ImportExcel saved as
 -- z<OutputName>_<the screen's staging table> (*_Imp), with the item's names and units. Also the order's tools and request data, and
 -- the receipt's cash payment.
 
 DELIMITER //
 
+-- The lines (PM_tmpCopy, as table Item holds them) of the document numbered (Head's column NoCol) or keyed EntryID in data set DataID,
+-- whose head h also meets Cond.
+CREATE PROCEDURE PM_spItem_IHR(IN DataID VARCHAR(20), IN Item VARCHAR(64), IN Head VARCHAR(64), IN NoCol VARCHAR(64), IN EntryID VARCHAR(50),
+    IN Cond VARCHAR(200))
+BEGIN
+    DECLARE vDb VARCHAR(70) DEFAULT IF(IFNULL(DataID, '') = '', '', CONCAT('`', CS_fnDataBase(DataID), '`.'));
+    DROP TEMPORARY TABLE IF EXISTS PM_tmpCopy;
+    SET @PM_sql = CONCAT('CREATE TEMPORARY TABLE PM_tmpCopy AS SELECT i.* FROM ', vDb, Item, ' i JOIN ', vDb, Head,
+        ' h ON h.MRowID = i.MRowID WHERE (h.', NoCol, ' = ? OR h.MRowID = ?)', Cond);
+    SET @PM_id = IFNULL(EntryID, '');
+    PREPARE PM_stmt FROM @PM_sql; EXECUTE PM_stmt USING @PM_id, @PM_id; DEALLOCATE PREPARE PM_stmt;
+END //
+
 CREATE PROCEDURE PM_spReceiveItem_IHR(IN DataID VARCHAR(20), IN EntryID VARCHAR(50), IN TransID2 VARCHAR(10))
 BEGIN
     DECLARE vKey VARCHAR(20) DEFAULT CONCAT('H', RIGHT(PM_fnNewID(), 19));
-    DROP TEMPORARY TABLE IF EXISTS PM_tmpCopy;
-    CREATE TEMPORARY TABLE PM_tmpCopy AS
-    SELECT i.* FROM PM_tblReceiveItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID
-     WHERE (e.DocumentID = EntryID OR e.MRowID = EntryID) AND e.TransID IN ('PI', 'PT');
+    CALL PM_spItem_IHR(DataID, 'PM_tblReceiveItem', 'GA_tblEntry', 'DocumentID', EntryID, ' AND h.TransID IN (''PI'', ''PT'')');
     UPDATE PM_tmpCopy c SET c.RowID = PM_fnNewID(), c.MRowID = '';
     INSERT INTO PM_tmpReceiveItem SELECT vKey, c.*, 0 FROM PM_tmpCopy c;
     CALL PM_spReceiveItem_Load('', TransID2, vKey, TRUE);
@@ -22,9 +32,7 @@ END //
 CREATE PROCEDURE PM_spOrderItem_IHR(IN DataID VARCHAR(20), IN EntryID VARCHAR(50))
 BEGIN
     DECLARE vKey VARCHAR(20) DEFAULT CONCAT('H', RIGHT(PM_fnNewID(), 19));
-    DROP TEMPORARY TABLE IF EXISTS PM_tmpCopy;
-    CREATE TEMPORARY TABLE PM_tmpCopy AS
-    SELECT i.* FROM PM_tblOrderItem i JOIN PM_tblOrder o ON o.MRowID = i.MRowID WHERE o.OrderID = EntryID OR o.MRowID = EntryID;
+    CALL PM_spItem_IHR(DataID, 'PM_tblOrderItem', 'PM_tblOrder', 'OrderID', EntryID, '');
     UPDATE PM_tmpCopy c SET c.RowID = PM_fnNewID(), c.MRowID = '';
     INSERT INTO PM_tmpOrderItem SELECT vKey, c.*, 0 FROM PM_tmpCopy c;
     CALL PM_spOrderItem_Load('', vKey, TRUE);
@@ -35,23 +43,26 @@ END //
 CREATE PROCEDURE PM_spRequestItem_IHR(IN DataID VARCHAR(20), IN EntryID VARCHAR(50))
 BEGIN
     DECLARE vKey VARCHAR(20) DEFAULT CONCAT('H', RIGHT(PM_fnNewID(), 19));
+    CALL PM_spItem_IHR(DataID, 'PM_tblRequestItem', 'PM_tblRequest', 'RequestID', EntryID, '');
     INSERT INTO PM_tmpRequestItem (SessionID, RowID, MRowID, SOMRowID, MPMRowID, IPMRowID, SODRowID, DevDate, StoreID, ItemID, ColorID, SizeID,
            AbcID, MarginPer, QtyUM1, QtyUM2, QtyUM3, CostUM1, CostAmt, Remark1, Remark2, SignalID, iRow)
     SELECT vKey, PM_fnNewID(), '', i.SOMRowID, i.MPMRowID, i.IPMRowID, i.SODRowID, i.DevDate, i.StoreID, i.ItemID, i.ColorID, i.SizeID,
            i.AbcID, i.MarginPer, i.QtyUM1, i.QtyUM2, i.QtyUM3, i.CostUM1, i.CostAmt, i.Remark1, i.Remark2, i.SignalID, i.iRow
-      FROM PM_tblRequestItem i JOIN PM_tblRequest q ON q.MRowID = i.MRowID WHERE q.RequestID = EntryID OR q.MRowID = EntryID;
+      FROM PM_tmpCopy i;
     CALL PM_spRequestItem_Load('', vKey, TRUE);
     DELETE t FROM PM_tmpRequestItem t WHERE t.SessionID = vKey;
+    DROP TEMPORARY TABLE PM_tmpCopy;
 END //
 
 CREATE PROCEDURE PM_spPriceMatrixItem_IHR(IN DataID VARCHAR(20), IN EntryID VARCHAR(50))
 BEGIN
     DECLARE vKey VARCHAR(20) DEFAULT CONCAT('H', RIGHT(PM_fnNewID(), 19));
+    CALL PM_spItem_IHR(DataID, 'PM_tblPriceMatrixItem', 'PM_tblPriceMatrix', 'MatrixID', EntryID, '');
     INSERT INTO PM_tmpPriceMatrixItem (SessionID, RowID, ItemID, ColorID, SizeID, UMID, QtyUM, UnitUM)
-    SELECT vKey, PM_fnNewID(), i.ItemID, i.ColorID, i.SizeID, i.UMID, i.QtyUM, i.UnitUM
-      FROM PM_tblPriceMatrixItem i JOIN PM_tblPriceMatrix m ON m.MRowID = i.MRowID WHERE m.MatrixID = EntryID OR m.MRowID = EntryID;
+    SELECT vKey, PM_fnNewID(), i.ItemID, i.ColorID, i.SizeID, i.UMID, i.QtyUM, i.UnitUM FROM PM_tmpCopy i;
     CALL PM_spPriceMatrixItem_Load(vKey, TRUE);
     DELETE t FROM PM_tmpPriceMatrixItem t WHERE t.SessionID = vKey;
+    DROP TEMPORARY TABLE PM_tmpCopy;
 END //
 
 -- The sheet z<OutputName>_<Name> with each line's item name and units (a new line: no RowID).
