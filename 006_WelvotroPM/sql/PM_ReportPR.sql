@@ -20,8 +20,7 @@ BEGIN
       LEFT JOIN (SELECT i.PRDRowID, SUM(i.QtyUM1) AS QtyOrd FROM PM_tblOrderItem i WHERE i.PRDRowID <> '' GROUP BY i.PRDRowID) k ON k.PRDRowID = d.RowID
      WHERE CASE IFNULL(iPR, 1) WHEN 2 THEN q.RequestDate BETWEEN Date1 AND Date2 WHEN 3 THEN q.iClosed = 0
                                 ELSE q.RequestDate <= Date2 AND q.iClosed = 0 END
-       AND (NOT IFNULL(IsBranch, 0) OR PM_fnPick(SessionID, 'ADB', '<Listed>', q.BranchID)
-            OR NOT EXISTS (SELECT 1 FROM CZ_tblPrintListed k2 WHERE k2.SessionID = SessionID AND k2.ListID = 'ADB'))
+       AND PM_fnBranch(SessionID, q.BranchID)
        AND PM_fnPick(SessionID, 'SO', SOID, IFNULL(s.OrderID, '')) AND PM_fnPick(SessionID, 'PR', PRID, q.RequestID)
        AND PM_fnPick(SessionID, 'ADU', CreatorID, q.CreatorID) AND PM_fnPick(SessionID, 'CLI', ItemID, d.ItemID)
        AND PM_fnPick(SessionID, 'CLIC', ColorID, d.ColorID) AND PM_fnPick(SessionID, 'CLIZ', SizeID, d.SizeID)
@@ -29,7 +28,8 @@ BEGIN
     CALL PM_spReport_Output(OutputName, 'PM_tmpPRTrial', IsReturn);
 END //
 
--- Bảng kê phiếu so sánh giá: iPC as iPR.
+-- Bảng kê phiếu so sánh giá: iPC as iPR; the sales order, product (its sales order line's item, else its own), colour and size of the
+-- request line compared.
 CREATE PROCEDURE PM_rptPRcomp(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN SOID VARCHAR(250), IN PRID VARCHAR(250),
     IN PCID VARCHAR(250), IN CreatorID VARCHAR(250), IN RItemID VARCHAR(250), IN ItemID VARCHAR(250), IN ColorID VARCHAR(250),
     IN SizeID VARCHAR(250), IN iPC TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
@@ -42,8 +42,12 @@ BEGIN
       FROM PM_tblCompare p JOIN PM_tblCompareItem d ON d.MRowID = p.MRowID
       LEFT JOIN PM_tblRequestItem r ON r.RowID = d.PRDRowID LEFT JOIN PM_tblRequest q ON q.MRowID = r.MRowID
       LEFT JOIN CL_tblItemList c ON c.ItemID = r.ItemID
+      LEFT JOIN SM_tblOrder s ON s.MRowID = r.SOMRowID LEFT JOIN SM_tblOrderItem si ON si.RowID = r.SODRowID
      WHERE CASE IFNULL(iPC, 1) WHEN 2 THEN p.EntryDate BETWEEN Date1 AND Date2 WHEN 3 THEN p.iClosed = 0
                                 ELSE p.EntryDate <= Date2 AND p.iClosed = 0 END
+       AND PM_fnBranch(SessionID, p.BranchID) AND PM_fnPick(SessionID, 'SO', SOID, IFNULL(s.OrderID, ''))
+       AND PM_fnPick(SessionID, 'CLIR', RItemID, IFNULL(si.ItemID, IFNULL(r.ItemID, ''))) AND PM_fnPick(SessionID, 'CLIC', ColorID, IFNULL(r.ColorID, ''))
+       AND PM_fnPick(SessionID, 'CLIZ', SizeID, IFNULL(r.SizeID, ''))
        AND PM_fnPick(SessionID, 'PR', PRID, IFNULL(q.RequestID, '')) AND PM_fnPick(SessionID, 'PC', PCID, p.EntryID)
        AND PM_fnPick(SessionID, 'ADU', CreatorID, p.CreatorID) AND PM_fnPick(SessionID, 'CLI', ItemID, IFNULL(r.ItemID, ''))
      ORDER BY p.EntryDate, p.EntryID, d.RowID;
@@ -100,7 +104,7 @@ END //
 CREATE PROCEDURE PM_rptPOservice(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN PRID VARCHAR(250), IN POID VARCHAR(250),
     IN ObjectID VARCHAR(250), IN iPO TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    CALL PM_spReport_POLines(SessionID, Date1, Date2, '', PRID, POID, '', ObjectID, '', '', '', iPO, IsBranch);
+    CALL PM_spReport_POLines(SessionID, Date1, Date2, '', '', PRID, POID, '', ObjectID, '', '', '', '', iPO, 1, IsBranch);
     DROP TEMPORARY TABLE IF EXISTS PM_tmpOut;
     CREATE TEMPORARY TABLE PM_tmpOut AS
     SELECT p.* FROM PM_tmpPO p LEFT JOIN CL_tblItemList c ON c.ItemID = p.ItemID WHERE IFNULL(c.iItem, 0) = 0
@@ -109,7 +113,8 @@ BEGIN
     CALL PM_spReport_Output(OutputName, 'PM_tmpPOservice', IsReturn);
 END //
 
--- Đánh giá năng lực nhà cung cấp: each vendor's order lines due in the period: delivered (QtyUMPIC, in unit 1 when iUM is 1), the
+-- Đánh giá năng lực nhà cung cấp: each vendor's order lines due in the period (of the branches picked; iObject 2 domestic vendors, 3
+-- overseas): delivered (QtyUMPIC, in unit 1 when iUM is 1), the
 -- deliveries (iDelivery), returned (iReturnQty, iReturnPer %), missing (iMissQty, iMissPer %) and late (iOverDue, iOverPer %).
 CREATE PROCEDURE PM_rptPOAssess(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN ObjectID VARCHAR(250), IN ItemGrpID VARCHAR(250),
     IN ItemID VARCHAR(250), IN iObject TINYINT, IN iUM TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
@@ -130,7 +135,8 @@ BEGIN
                             JOIN PM_tblReceiveItem i ON i.RowID = t.PODRowID WHERE e.TransID = 'PT' AND i.PODRowID = d.RowID), 0) AS QtyRet
               FROM PM_tblOrder o JOIN PM_tblOrderItem d ON d.MRowID = o.MRowID
               LEFT JOIN CL_tblObjectList b ON b.ObjectID = o.ObjectID LEFT JOIN CL_tblItemList c ON c.ItemID = d.ItemID
-             WHERE IFNULL(d.DevDate, o.OrderDate) BETWEEN Date1 AND Date2 AND o.IsParent = 0
+             WHERE IFNULL(d.DevDate, o.OrderDate) BETWEEN Date1 AND Date2 AND o.IsParent = 0 AND PM_fnBranch(SessionID, o.BranchID)
+               AND (IFNULL(iObject, 1) NOT IN (2, 3) OR IFNULL(b.IsOversea, 0) = (iObject = 3))
                AND PM_fnPick(SessionID, 'CLO', ObjectID, o.ObjectID) AND PM_fnPick(SessionID, 'CLIG', ItemGrpID, IFNULL(c.ItemGrpID, ''))
                AND PM_fnPick(SessionID, 'CLI', ItemID, d.ItemID)) x
      GROUP BY x.ObjectID, x.ObjectName1
@@ -138,12 +144,35 @@ BEGIN
     CALL PM_spReport_Output(OutputName, 'PM_tmpPOAssess', IsReturn);
 END //
 
--- Báo cáo mua hàng đa chiều: the period's receipt and return lines (signed), for the pivot the options group.
+-- Whether a receipt line passes PM56's box of a grouping level (ListID G1, G2, G3) whose option is OptionID: the line's store (G2),
+-- vendor group (G3), vendor (G4), invoice vendor (G5), buyer (G6), item group (G7), series (G8, G13), item (G9), order (G10) or
+-- receipt (G12), as PM_fnPick reads the box; the other options' boxes filter nothing.
+CREATE FUNCTION PM_fnGroupIn(SessionID VARCHAR(50), ListID VARCHAR(20), OptionID VARCHAR(10), Filter VARCHAR(250), StoreID VARCHAR(50),
+    ObjGrpID VARCHAR(50), ObjectID VARCHAR(50), DebtObjID VARCHAR(50), StaffID VARCHAR(50), ItemGrpID VARCHAR(50), SeriesID VARCHAR(50),
+    ItemID VARCHAR(50), POID VARCHAR(50), DocumentID VARCHAR(50)) RETURNS BOOLEAN
+    READS SQL DATA
+BEGIN
+    DECLARE v VARCHAR(50) DEFAULT CASE OptionID WHEN 'G2' THEN StoreID WHEN 'G3' THEN ObjGrpID WHEN 'G4' THEN ObjectID WHEN 'G5' THEN DebtObjID
+        WHEN 'G6' THEN StaffID WHEN 'G7' THEN ItemGrpID WHEN 'G8' THEN SeriesID WHEN 'G13' THEN SeriesID WHEN 'G9' THEN ItemID
+        WHEN 'G10' THEN POID WHEN 'G12' THEN DocumentID END;
+    RETURN v IS NULL OR PM_fnPick(SessionID, ListID, Filter, v);
+END //
+
+-- Báo cáo mua hàng đa chiều: the period's receipt and return lines (signed) that the three levels' boxes take (PM_fnGroupIn), for the
+-- pivot the options group.
 CREATE PROCEDURE PM_rptViewPivot(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN Option1ID VARCHAR(50), IN Option2ID VARCHAR(50),
     IN Option3ID VARCHAR(50), IN Group1ID VARCHAR(50), IN Group2ID VARCHAR(50), IN Group3ID VARCHAR(50), IN iObject TINYINT, IN iData TINYINT,
     IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
     CALL PM_spReport_Lines(SessionID, 'PI,PT', Date1, Date2, '', '', '', '', '', '', '', iData, iObject, IsBranch, '');
+    DELETE l FROM PM_tmpLine l JOIN PM_tblReceive r ON r.MRowID = l.MRowID
+      LEFT JOIN CL_tblObjectList o ON o.ObjectID = l.ObjectID LEFT JOIN CL_tblItemList c ON c.ItemID = l.ItemID
+     WHERE NOT (PM_fnGroupIn(SessionID, 'G1', Option1ID, Group1ID, l.StoreID, IFNULL(o.ObjGrpID, ''), l.ObjectID, r.DebtObjID, r.StaffID,
+                             l.ItemGrpID, IFNULL(c.SeriesID, ''), l.ItemID, l.POID, l.DocumentID)
+            AND PM_fnGroupIn(SessionID, 'G2', Option2ID, Group2ID, l.StoreID, IFNULL(o.ObjGrpID, ''), l.ObjectID, r.DebtObjID, r.StaffID,
+                             l.ItemGrpID, IFNULL(c.SeriesID, ''), l.ItemID, l.POID, l.DocumentID)
+            AND PM_fnGroupIn(SessionID, 'G3', Option3ID, Group3ID, l.StoreID, IFNULL(o.ObjGrpID, ''), l.ObjectID, r.DebtObjID, r.StaffID,
+                             l.ItemGrpID, IFNULL(c.SeriesID, ''), l.ItemID, l.POID, l.DocumentID));
     DROP TEMPORARY TABLE IF EXISTS PM_tmpOut;
     CREATE TEMPORARY TABLE PM_tmpOut AS
     SELECT l.TransID, l.DocumentID, l.DocumentDate, DATE_FORMAT(l.DocumentDate, '%Y/%m') AS PeriodID, l.BranchID, l.ObjectID, l.ObjectName1,

@@ -109,8 +109,8 @@ BEGIN
     CALL SM_spReport_Output(OutputName, 'SM_tmp67Implm3', IsReturn);
 END //
 
--- Báo cáo thay đổi đơn hàng: the orders with log lines dated Date1..Date2 (iSO 2: not closed), a row an order (returned, and
--- SM_tmp68Logs1), and their log lines (SM_tmp68Logs2: GroupText the action, ProperID what it touched) by the order's iRowID.
+-- Báo cáo thay đổi đơn hàng: the orders of the branches picked with log lines dated Date1..Date2 (iSO 2: not closed), a row an order
+-- (returned, and SM_tmp68Logs1), and their log lines (SM_tmp68Logs2: GroupText the action, ProperID what it touched) by the order's iRowID.
 CREATE PROCEDURE SM_rpt68Logs(IN SessionID VARCHAR(50), IN Date1 DATETIME, IN Date2 DATETIME, IN ObjectID VARCHAR(250), IN EntrySO VARCHAR(250),
     IN ItemID VARCHAR(250), IN iSO TINYINT, IN iObject TINYINT, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
@@ -123,7 +123,7 @@ BEGIN
             UNION ALL
             SELECT p.MRowID, p.CreatorID, 'Approved', 'iApp', p.iApp, p.TaskText, p.CreatedDate FROM AP_tblApprovedLog p WHERE p.TransID = 'SO') g
       JOIN SM_tblOrder r ON r.MRowID = g.MRowID LEFT JOIN CL_tblObjectList o ON o.ObjectID = r.ObjectID
-     WHERE g.CreatedDate BETWEEN Date1 AND Date2 AND (IFNULL(iSO, 1) <> 2 OR r.iClosed = 0)
+     WHERE g.CreatedDate BETWEEN Date1 AND Date2 AND (IFNULL(iSO, 1) <> 2 OR r.iClosed = 0) AND PM_fnBranch(SessionID, r.BranchID)
        AND (IFNULL(iObject, 1) NOT IN (2, 3) OR IFNULL(o.IsOversea, 0) = (iObject = 3))
        AND PM_fnPick(SessionID, 'CLO', ObjectID, r.ObjectID) AND PM_fnPick(SessionID, 'SO', EntrySO, r.OrderID)
        AND (IFNULL(ItemID, '') IN ('', '%') OR EXISTS (SELECT 1 FROM SM_tblOrderItem d WHERE d.MRowID = r.MRowID AND PM_fnPick(SessionID, 'CLI', ItemID, d.ItemID)));

@@ -6,8 +6,8 @@
 
 DELIMITER //
 
--- SM_tmpLine: the order lines the filters take; iSO 1 not closed and dated up to Date2, 2 dated Date1..Date2, 3 not closed; iObject 2
--- domestic customers, 3 overseas.
+-- SM_tmpLine: the order lines the filters take; iSO 1 not closed and dated up to Date2, 2 dated Date1..Date2, 3 not closed, 0 (one
+-- order typed) any; iObject 2 domestic customers, 3 overseas.
 CREATE PROCEDURE SM_spReport_Orders(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN SOID VARCHAR(250), IN CreatorID VARCHAR(250),
     IN ObjectID VARCHAR(250), IN StaffID VARCHAR(250), IN StoreID VARCHAR(250), IN ItemGrpID VARCHAR(250), IN ItemID VARCHAR(250),
     IN ColorID VARCHAR(250), IN SizeID VARCHAR(250), IN iSO TINYINT, IN iObject TINYINT, IN IsBranch BOOLEAN)
@@ -23,11 +23,10 @@ BEGIN
       LEFT JOIN (SELECT b.SODRowID, SUM(IF(e.TransID = 'ST', -1, 1) * i.QtyUM1) AS QtyDev
                    FROM SM_tblDeliverySub b JOIN SM_tblDeliveryItem i ON i.RowID = b.RowID JOIN GA_tblEntry e ON e.MRowID = i.MRowID
                   WHERE b.SODRowID <> '' GROUP BY b.SODRowID) k ON k.SODRowID = d.RowID
-     WHERE d.ItemID <> '' AND CASE IFNULL(iSO, 1) WHEN 2 THEN r.OrderDate BETWEEN Date1 AND Date2 WHEN 3 THEN r.iClosed = 0
+     WHERE d.ItemID <> '' AND CASE IFNULL(iSO, 1) WHEN 0 THEN TRUE WHEN 2 THEN r.OrderDate BETWEEN Date1 AND Date2 WHEN 3 THEN r.iClosed = 0
                                                   ELSE r.OrderDate <= Date2 AND r.iClosed = 0 END
        AND (IFNULL(iObject, 1) NOT IN (2, 3) OR IFNULL(o.IsOversea, 0) = (iObject = 3))
-       AND (NOT IFNULL(IsBranch, 0) OR PM_fnPick(SessionID, 'ADB', '<Listed>', r.BranchID)
-            OR NOT EXISTS (SELECT 1 FROM CZ_tblPrintListed k2 WHERE k2.SessionID = SessionID AND k2.ListID = 'ADB'))
+       AND PM_fnBranch(SessionID, r.BranchID)
        AND PM_fnPick(SessionID, 'SO', SOID, r.OrderID) AND PM_fnPick(SessionID, 'ADU', CreatorID, r.CreatorID)
        AND PM_fnPick(SessionID, 'CLO', ObjectID, r.ObjectID) AND PM_fnPick(SessionID, 'CLOS', StaffID, r.StaffID)
        AND PM_fnPick(SessionID, 'CLS', StoreID, d.StoreID) AND PM_fnPick(SessionID, 'CLIG', ItemGrpID, IFNULL(c.ItemGrpID, ''))
@@ -83,7 +82,7 @@ BEGIN
 END //
 
 -- Tình trạng đơn hàng tổng: the parent orders' lines (SM_tmp65Parent2) with what their child orders took, and the child orders' lines
--- (SM_tmp61Trial2); the parents' rows come back.
+-- (SM_tmp61Trial2, delivered and left as SM_rpt61Trial counts them); the parents' rows come back.
 CREATE PROCEDURE SM_rpt65Parent(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN SOID VARCHAR(250), IN CreatorID VARCHAR(250),
     IN ObjectID VARCHAR(250), IN ItemGrpID VARCHAR(250), IN ItemID VARCHAR(250), IN ColorID VARCHAR(250), IN SizeID VARCHAR(250), IN iSO TINYINT,
     IN iObject TINYINT, IN IsBranch BOOLEAN, IN IsAdmin BOOLEAN, IN LoginID VARCHAR(50), IN MenuID VARCHAR(20), IN OutputName VARCHAR(100))
@@ -91,8 +90,11 @@ BEGIN
     CALL SM_spReport_Orders(SessionID, Date1, Date2, SOID, CreatorID, ObjectID, '', '', ItemGrpID, ItemID, ColorID, SizeID, iSO, iObject, IsBranch);
     DROP TEMPORARY TABLE IF EXISTS SM_tmpOut;
     CREATE TEMPORARY TABLE SM_tmpOut AS
-    SELECT c.SOID, c.OrderDate, c.ObjectID, c.ObjectName1, c.ItemID, c.ItemName1, c.QtyUM1, c.QtyDev, c.QtyLeft, IFNULL(p.OrderID, '') AS ParentID,
-           c.SODRowID AS ParentRowID
+    SELECT c.SOID, c.OrderDate, c.ObjectID, c.ObjectName1, c.ItemID, c.ItemName1, c.DevDate, c.LtdDate, c.UMID, c.QtyUM1, c.QtyDev, c.QtyLeft,
+           IF(c.QtyUM1 = 0, 100, ROUND(c.QtyDev * 100 / c.QtyUM1, 2)) AS ProgrSO, c.BaseAmtBefVat AS BaseAmtBefVatSO,
+           IF(c.QtyUM1 = 0, 0, ROUND(c.BaseAmtBefVat * c.QtyDev / c.QtyUM1, 0)) AS BaseAmtBefVatSI,
+           c.BaseAmtBefVat - IF(c.QtyUM1 = 0, 0, ROUND(c.BaseAmtBefVat * c.QtyDev / c.QtyUM1, 0)) AS BaseAmtBefVatRM,
+           IFNULL(p.OrderID, '') AS ParentID, c.SODRowID AS ParentRowID
       FROM SM_tblOrderItem x JOIN SM_tmpLine c ON c.RowID = x.RowID LEFT JOIN SM_tblOrder p ON p.MRowID = c.SOMRowID
      WHERE c.IsParent = 0 AND c.SODRowID <> '';
     CALL SM_spReport_Output(OutputName, 'SM_tmp61Trial2', 0);
@@ -106,15 +108,17 @@ BEGIN
     CALL SM_spReport_Output(OutputName, 'SM_tmp65Parent1,SM_tmp65Parent2', 1);
 END //
 
--- Đơn hàng: kết thúc đơn hàng: the closed orders dated Date1..Date2, each line with what was delivered of it.
+-- Đơn hàng: kết thúc đơn hàng: the closed orders (iSO 1 dated up to Date2, 2 dated Date1..Date2, else any date), each line with what
+-- was delivered of it.
 CREATE PROCEDURE SM_rpt66Closed(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN SOID VARCHAR(250), IN CreatorID VARCHAR(250),
     IN ObjectID VARCHAR(250), IN RItemID VARCHAR(250), IN iSO TINYINT, IN iObject TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN,
     IN IsAdmin BOOLEAN, IN LoginID VARCHAR(50), IN MenuID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
-    CALL SM_spReport_Orders(SessionID, Date1, Date2, SOID, CreatorID, ObjectID, '', '', '', '', '', '', 2, iObject, IsBranch);
+    CALL SM_spReport_Orders(SessionID, Date1, Date2, SOID, CreatorID, ObjectID, '', '', '', '', '', '', IF(iSO = 2, 2, 0), iObject, IsBranch);
     DROP TEMPORARY TABLE IF EXISTS SM_tmpOut;
     CREATE TEMPORARY TABLE SM_tmpOut AS
-    SELECT l.* FROM SM_tmpLine l WHERE l.iClosed <> 0 AND PM_fnPick(SessionID, 'CLIR', RItemID, l.ItemID) ORDER BY l.OrderDate, l.SOID, l.RowID;
+    SELECT l.* FROM SM_tmpLine l WHERE l.iClosed <> 0 AND PM_fnPick(SessionID, 'CLIR', RItemID, l.ItemID) AND (IFNULL(iSO, 1) <> 1 OR l.OrderDate <= Date2)
+     ORDER BY l.OrderDate, l.SOID, l.RowID;
     CALL SM_spReport_Output(OutputName, 'SM_tmp66Closed', IsReturn);
 END //
 
@@ -136,8 +140,9 @@ BEGIN
     CALL SM_spReport_Output(OutputName, 'SM_tmp72Lists', IsReturn);
 END //
 
--- Kế hoạch giao hàng: the master plans dated Date1..Date2 (iSM 2: the open ones), each line with its order; SM_tmp73Implm5 holds no
--- production stages (SM's plans keep none).
+-- Kế hoạch giao hàng: the master plans dated Date1..Date2 (iSM 2: the open ones) of the branches picked, each line with its order (iObject
+-- as SM_spReport_Orders'; StageID: the lines whose order line production orders of those stages make, MM_tblOrderF by SODRowID) and
+-- its quantity under its delivery day (PM_spReport_Days); SM_tmp73Implm5 holds no production stages (SM's plans keep none).
 CREATE PROCEDURE SM_rpt73Implm(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN ObjectID VARCHAR(250), IN SMID VARCHAR(250),
     IN SOID VARCHAR(250), IN StageID VARCHAR(250), IN iSM TINYINT, IN iObject TINYINT, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
@@ -151,10 +156,14 @@ BEGIN
       FROM SM_tblMaster m JOIN SM_tblMasterItem i ON i.MRowID = m.MRowID LEFT JOIN SM_tblOrder r ON r.MRowID = i.SOMRowID
       LEFT JOIN SM_tblOrderItem d ON d.RowID = i.SODRowID LEFT JOIN CL_tblObjectList o ON o.ObjectID = r.ObjectID
       LEFT JOIN CL_tblItemList c ON c.ItemID = d.ItemID
-     WHERE m.MasterDate BETWEEN Date1 AND Date2 AND (IFNULL(iSM, 1) <> 2 OR m.iClosed = 0)
+     WHERE m.MasterDate BETWEEN Date1 AND Date2 AND (IFNULL(iSM, 1) <> 2 OR m.iClosed = 0) AND PM_fnBranch(SessionID, m.BranchID)
+       AND (IFNULL(iObject, 1) NOT IN (2, 3) OR IFNULL(o.IsOversea, 0) = (iObject = 3))
        AND PM_fnPick(SessionID, 'CLO', ObjectID, IFNULL(r.ObjectID, '')) AND PM_fnPick(SessionID, 'SM', SMID, m.MasterID)
        AND PM_fnPick(SessionID, 'SO', SOID, IFNULL(r.OrderID, ''))
+       AND (IFNULL(StageID, '') IN ('', '%') OR EXISTS (SELECT 1 FROM MM_tblOrderF f JOIN MM_tblOrder g ON g.MRowID = f.MRowID
+                                                        WHERE f.SODRowID = i.SODRowID AND i.SODRowID <> '' AND PM_fnPick(SessionID, 'CLXMS', StageID, g.StageID)))
      ORDER BY m.MasterDate, m.MasterID, i.iRow;
+    CALL PM_spReport_Days('SM_tmpOut', 'DevDate', 'QtyUM1', Date1 - INTERVAL 1 DAY, Date2);
     CALL SM_spReport_Output(OutputName, 'SM_tmp73Implm1,SM_tmp73Implm2', IsReturn);
 END //
 
@@ -175,8 +184,7 @@ BEGIN
              ON k.SMMRowID = m.MRowID AND k.SODRowID = i.SODRowID
      WHERE CASE IFNULL(iSM, 1) WHEN 2 THEN m.MasterDate BETWEEN Date1 AND Date2 WHEN 3 THEN m.iClosed = 0
                                 ELSE m.MasterDate <= Date2 AND m.iClosed = 0 END
-       AND (NOT IFNULL(IsBranch, 0) OR PM_fnPick(SessionID, 'ADB', '<Listed>', m.BranchID)
-            OR NOT EXISTS (SELECT 1 FROM CZ_tblPrintListed k2 WHERE k2.SessionID = SessionID AND k2.ListID = 'ADB'))
+       AND PM_fnBranch(SessionID, m.BranchID)
        AND PM_fnPick(SessionID, 'SM', SMID, m.MasterID) AND PM_fnPick(SessionID, 'CLIG', ItemGrpID, IFNULL(c.ItemGrpID, ''))
        AND PM_fnPick(SessionID, 'CLI', ItemID, IFNULL(d.ItemID, '')) AND PM_fnPick(SessionID, 'CLIC', ColorID, IFNULL(d.ColorID, ''))
        AND PM_fnPick(SessionID, 'CLIZ', SizeID, IFNULL(d.SizeID, ''))
