@@ -263,6 +263,67 @@ Public Class YPTests
         Next
     End Sub
 
+    ' YPWW: a roll weighed on a machine line that the report loaded but nobody saved yet writes that line with its item and order
+    ' line; the report read again shows the weight on it.
+    <Fact>
+    Public Sub WeavingLine_KeepsAWeighingOnALineNotSavedYet()
+        Orders()
+        Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1, UMID1, UMID2, UMID3) VALUES ('YPROLL', 'Cuộn dệt thử', 'KG', 'KG', 'YKG')")
+        Exec("INSERT IGNORE INTO MM_tblOrder (MRowID, OrderID, OrderDate, TransID) VALUES ('YPTMOW', 'YPMOW', CURDATE(), 'MO')")
+        Exec("INSERT IGNORE INTO MM_tblOrderF (RowID, MRowID, FItemID, QtyUM1) VALUES ('YPTMOFW', 'YPTMOW', 'YPROLL', 3000)")
+        Schedule("YPW", "YPTMOFW")
+        Exec("DELETE w FROM YP_tblDailyList d JOIN YP_tblDailyWork w ON w.MRowID = d.MRowID WHERE d.TransID = 'YPW'")
+        Call New Welvotro.SS.SS_clsSetup With {.UserID = JS_LoginID, .PortName = "", .IsPause2 = True}.DataSave()
+        Dim screen = Session.Open("YPWW")
+        Session.Enter(screen, "slkDepartID", "YPD1")
+        Session.Enter(screen, "slkMacCateID", "YPCAT")
+        Session.Enter(screen, "optShift", "1N1")
+        Dim bar = Session.Find(Of Control)(screen, "JS_PrintBar1")
+        Session.Press(bar, "btnPrint")
+        Dim items = Session.Find(Of GridView)(screen, "dgbItem")
+        Dim row = Enumerable.Range(0, items.RowCount).Single(Function(i) CStr(items.GetRowCellValue(i, "MachineID")) = "YPMAC1")
+        WhileShown(Of Welvotro.SS.SS_frmScaleWeave)(
+            Sub() GetType(GridView).GetMethod("OnRowCellClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).
+                      Invoke(items, {row, items.Columns("QtyUM1EB"), MouseButtons.Left, 2, Point.Empty}),
+            Sub(f)
+                Session.Enter(f, "nudKgGross", 21.3D)
+                Session.Enter(f, "nudKgPack2", 0.3D)
+                Session.Enter(f, "nudQtyUM3", 21D)
+                Session.Press(f, "btnSave")
+            End Sub)
+        Session.Press(bar, "btnPrint")
+        items = Session.Find(Of GridView)(screen, "dgbItem")
+        row = Enumerable.Range(0, items.RowCount).Single(Function(i) CStr(items.GetRowCellValue(i, "MachineID")) = "YPMAC1")
+        Assert.Equal({"YPROLL", "YPTMOFW", "21"}, {"ViewI3ID", "MOfRowID", "QtyUM1EB"}.Select(Function(c) String.Format("{0:0.##}", items.GetRowCellValue(row, c))))
+        screen.Close()
+    End Sub
+
+    ' YPR31: a daily report with two of the department's three machines picked in its machine picker shows those two only.
+    <Fact>
+    Public Sub DailyReport_ShowsTheMachinesPicked()
+        Plant()
+        Exec("INSERT IGNORE INTO EM_tblMachine (MachineID, MachineName1, ModelID, ProdLineID, DepartID) VALUES ('YPMAC2', 'Máy sợi 2', 'YPMOD', 'YPL1', 'YPD1'), ('YPMAC3', 'Máy sợi 3', 'YPMOD', 'YPL1', 'YPD1')")
+        Exec("UPDATE EM_tblMachine SET MacCateID = 'YPCAT' WHERE MachineID LIKE 'YPMAC_'")
+        Exec("INSERT IGNORE INTO YP_tblDailyList (MRowID, TransID, DepartID, MacCateID, WorkDate, ShiftCode) VALUES ('YPTPK', 'YPR', 'YPD1', 'YPCAT', CURDATE(), '1N')")
+        Exec("INSERT IGNORE INTO YP_tblDailyWork (RowID, MRowID, ShiftSub, MachineID, QtyUM1IV) VALUES ('YPTPK1', 'YPTPK', '1N1', 'YPMAC1', 10), ('YPTPK2', 'YPTPK', '1N1', 'YPMAC2', 20), ('YPTPK3', 'YPTPK', '1N1', 'YPMAC3', 30)")
+        Dim screen = Session.Open("YPR31")
+        Dim box = Session.Find(Of DevExpress.XtraEditors.ButtonEdit)(Session.Find(Of Control)(screen, "AP_MacListed1"), "txtID")
+        WhileShown(Of Welvotro.AP.AP_frmPrintList)(Sub() box.PerformClick(box.Properties.Buttons(0)),
+                                                   Sub(f)
+                                                       Session.Find(Of JS_FindBar)(f, "JS_FindBar1").Find()
+                                                       Dim list = Session.Find(Of JS_GridView)(f, "dgvList")
+                                                       For i = 0 To list.RowCount - 1
+                                                           If {"YPMAC1", "YPMAC3"}.Contains(CStr(list.GetRowCellValue(i, "PrintID"))) Then list.CheckSelection.SelectRow(i, True)
+                                                       Next
+                                                       Session.Press(f, "btnSave")
+                                                   End Sub)
+        Assert.Equal("<Listed>", box.Text)
+        Session.Press(Session.Find(Of Control)(screen, "JS_PrintBar1"), "btnGrid")
+        Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
+        Assert.Equal({"YPMAC1", "YPMAC3"}, Enumerable.Range(0, grid.RowCount).Where(Function(i) CStr(grid.GetRowCellValue(i, "DepartID")) = "YPD1").
+                         Select(Function(i) CStr(grid.GetRowCellValue(i, "MachineID"))).OrderBy(Function(m) m))
+    End Sub
+
     ' YPY34: the wage rate report shows each worker's rate on the latest sheet of the department dated on or before its date.
     <Fact>
     Public Sub RateReport_ShowsTheRateInForce()

@@ -121,13 +121,17 @@ BEGIN
 END //
 
 -- A roll weighed on its weaving line: saved again it replaces the row; the line of the weaving report (YP_tblDailyWork) takes
--- its workers, end-of-shift quantities, wage quantities and roll count.
+-- its workers, end-of-shift quantities, wage quantities and roll count; a line not saved yet is written as the report shows it
+-- (machine, item, units, order line).
 CREATE PROCEDURE SS_spWeaveSave_Save(IN RowID VARCHAR(40), IN MRowID VARCHAR(20), IN MachineID VARCHAR(50), IN Emp1RowID VARCHAR(20),
     IN Emp2RowID VARCHAR(20), IN Emp3RowID VARCHAR(20), IN Emp4RowID VARCHAR(20), IN ViewI3ID VARCHAR(50), IN ShiftSub VARCHAR(10),
     IN KgPack1 DECIMAL(18,4), IN KgPack2 DECIMAL(18,4), IN KgNet DECIMAL(18,4), IN QtyUM1EB DECIMAL(18,4), IN QtyUM2EB DECIMAL(18,4),
     IN QtyUM3EB DECIMAL(18,4), IN SalaQty1 DECIMAL(18,4), IN SalaQty2 DECIMAL(18,4), IN RollCount INT, IN IsPaused BOOLEAN,
-    IN CreatorID VARCHAR(20))
+    IN CreatorID VARCHAR(20), IN UMID1 VARCHAR(20), IN UMID2 VARCHAR(20), IN MOfRowID VARCHAR(20))
 BEGIN
+    INSERT IGNORE INTO YP_tblDailyWork (RowID, MRowID, ShiftSub, MachineID, ViewI3ID, UMID1, UMID2, MOfRowID)
+    VALUES (IFNULL(RowID, ''), IFNULL(MRowID, ''), IFNULL(ShiftSub, ''), IFNULL(MachineID, ''), IFNULL(ViewI3ID, ''), IFNULL(UMID1, ''),
+            IFNULL(UMID2, ''), IFNULL(MOfRowID, ''));
     REPLACE INTO SS_tblWeaveSave (RowID, MRowID, MachineID, Emp1RowID, Emp2RowID, Emp3RowID, Emp4RowID, ViewI3ID, ShiftSub, KgPack1, KgPack2,
                                   KgNet, QtyUM1EB, QtyUM2EB, QtyUM3EB, SalaQty1, SalaQty2, RollCount, IsPaused, CreatorID)
     VALUES (IFNULL(RowID, ''), IFNULL(MRowID, ''), IFNULL(MachineID, ''), IFNULL(Emp1RowID, ''), IFNULL(Emp2RowID, ''), IFNULL(Emp3RowID, ''),

@@ -62,6 +62,10 @@ Public Class SS_clsScaleWeave
             .SqlParaAdd("@RollCount", WeaveRow("RollCount"))
             .SqlParaAdd("@IsPaused", IsPaused)
             .SqlParaAdd("@CreatorID", JS_Common.JS_LoginID)
+            ' A line not saved yet is written with the units and order line that the report shows.
+            .SqlParaAdd("@UMID1", WeaveRow("UMID1"))
+            .SqlParaAdd("@UMID2", WeaveRow("UMID2"))
+            .SqlParaAdd("@MOfRowID", WeaveRow("MOfRowID"))
             Return .ExecNonTrans
         End With
     End Function

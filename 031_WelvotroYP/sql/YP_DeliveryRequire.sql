@@ -47,7 +47,8 @@ BEGIN
     UPDATE IM_tblRequireItem i SET i.Remark1 = IFNULL(Remark1, '') WHERE i.RowID = RowID;
 END //
 
--- Whether a value passes a picker's filter: '' or '%' takes all, '<Listed>' the codes picked under SessionID for the list, else LIKE.
+-- Whether a value passes a picker's filter: '' or '%' takes all, '<Listed>' the codes picked under SessionID for the list, else LIKE
+-- (a typed '*' as '%').
 CREATE FUNCTION YP_fnIn(pSessionID VARCHAR(50), pListID VARCHAR(20), pValue VARCHAR(50), pFilter VARCHAR(50)) RETURNS BOOLEAN
     READS SQL DATA
 BEGIN
@@ -55,7 +56,7 @@ BEGIN
     IF pFilter = '<Listed>' THEN
         RETURN EXISTS (SELECT 1 FROM CZ_tblPrintListed p WHERE p.SessionID = pSessionID AND p.ListID = pListID AND p.PrintID = pValue);
     END IF;
-    RETURN IFNULL(pValue, '') LIKE pFilter;
+    RETURN IFNULL(pValue, '') LIKE REPLACE(pFilter, '*', '%');
 END //
 
 DELIMITER ;
@@ -78,6 +79,7 @@ BEGIN
       LEFT JOIN CL_tblObjectList o ON o.ObjectID = e.ObjectID
       LEFT JOIN CL_tblItemList t ON t.ItemID = i.ItemID
      WHERE IFNULL(q.DevDate, e.DocumentDate) BETWEEN Date1 AND Date2 AND YP_fnIn(SessionID, 'ADT', q.TransIV, TransID)
+       AND EV_fnBranchPicked(SessionID, e.BranchID)
        AND YP_fnIn(SessionID, 'CLO', e.ObjectID, ObjectID) AND YP_fnIn(SessionID, 'CLT', q.DevTruckID, TruckID)
        AND (IFNULL(ObjTruckID, '') IN ('', '%') OR EXISTS (SELECT 1 FROM CL_tblTruckList k WHERE k.TruckID = q.DevTruckID
                                                             AND YP_fnIn(SessionID, 'CLOT', k.ObjectID, ObjTruckID)))

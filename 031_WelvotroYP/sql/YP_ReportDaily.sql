@@ -5,11 +5,13 @@
 
 DELIMITER //
 
--- The machine lines of TransID from Date1 to Date2 (ShiftCode '' or '%' every shift) into YP_tmpOut: the quantity as the line's
+-- The machine lines of TransID from Date1 to Date2 (ShiftCode '' or '%' every shift) of the codes picked under SessionID (of
+-- the order lines of sales orders SOID) into YP_tmpOut: the quantity as the line's
 -- screen records it (weaving: the end-of-shift quantity, QtyUM1SS, and the rolls weighed on the scale, QtyUM1EB), and iRowID, the
 -- key that the line's workers share (weaving: the line's own, as the line keeps its weavers; else the report and sub-shift).
-CREATE PROCEDURE YP_spRptWork(IN TransID VARCHAR(10), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(50), IN MacCateID VARCHAR(50),
-    IN ModelID VARCHAR(50), IN ProdLineID VARCHAR(50), IN MachineID VARCHAR(50), IN ShiftCode VARCHAR(10), IN ItemID VARCHAR(50))
+CREATE PROCEDURE YP_spRptWork(IN SessionID VARCHAR(50), IN TransID VARCHAR(10), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(50),
+    IN MacCateID VARCHAR(50), IN ModelID VARCHAR(50), IN ProdLineID VARCHAR(50), IN MachineID VARCHAR(50), IN ShiftCode VARCHAR(10),
+    IN ItemID VARCHAR(50), IN SOID VARCHAR(50))
 BEGIN
     DROP TEMPORARY TABLE IF EXISTS YP_tmpOut;
     CREATE TEMPORARY TABLE YP_tmpOut AS
@@ -24,15 +26,19 @@ BEGIN
       LEFT JOIN EM_tblMachine c ON c.MachineID = w.MachineID
       LEFT JOIN CL_tblObjectList o ON o.ObjectID = d.DepartID
       LEFT JOIN CL_tblItemList i ON i.ItemID = w.ViewI3ID
-     WHERE YP_fnPick(TransID, d.TransID) AND d.WorkDate BETWEEN Date1 AND Date2 AND YP_fnPick(DepartID, d.DepartID)
-       AND YP_fnPick(MacCateID, d.MacCateID) AND YP_fnPick(ModelID, IFNULL(c.ModelID, '')) AND YP_fnPick(ProdLineID, IFNULL(c.ProdLineID, ''))
-       AND YP_fnPick(MachineID, w.MachineID) AND YP_fnPick(ShiftCode, d.ShiftCode) AND YP_fnPick(ItemID, w.ViewI3ID)
+      LEFT JOIN MM_tblOrderF f ON f.RowID = w.MOfRowID
+      LEFT JOIN SM_tblOrder so ON so.MRowID = f.SOMRowID
+     WHERE YP_fnPick(SessionID, '', TransID, d.TransID) AND d.WorkDate BETWEEN Date1 AND Date2
+       AND YP_fnPick(SessionID, 'ADD', DepartID, d.DepartID) AND YP_fnPick(SessionID, 'EMC', MacCateID, d.MacCateID)
+       AND YP_fnPick(SessionID, 'EML', ModelID, IFNULL(c.ModelID, '')) AND YP_fnPick(SessionID, 'EMG', ProdLineID, IFNULL(c.ProdLineID, ''))
+       AND YP_fnPick(SessionID, 'EEL', MachineID, w.MachineID) AND YP_fnPick(SessionID, '', ShiftCode, d.ShiftCode)
+       AND YP_fnPick(SessionID, 'CLI', ItemID, w.ViewI3ID) AND YP_fnPick(SessionID, 'SO', SOID, IFNULL(so.OrderID, ''))
      ORDER BY d.WorkDate, w.MachineID, w.ShiftSub, w.ViewI3ID;
 END //
 
 -- The workers of TransID's reports from Date1 to Date2 into YP_tmpOut, with the iRowID of the machine lines they work on: the
 -- report's workers of a sub-shift (YP_tblDailyEmp) and, as the wage run reads them, those kept on a machine line (EmpRow1ID..4).
-CREATE PROCEDURE YP_spRptEmp(IN TransID VARCHAR(10), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(50), IN MacCateID VARCHAR(50),
+CREATE PROCEDURE YP_spRptEmp(IN SessionID VARCHAR(50), IN TransID VARCHAR(10), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(50), IN MacCateID VARCHAR(50),
     IN ProdLineID VARCHAR(50), IN ShiftCode VARCHAR(10))
 BEGIN
     DROP TEMPORARY TABLE IF EXISTS YP_tmpOut;
@@ -50,140 +56,147 @@ BEGIN
              WHERE ELT(n.seq, w.EmpRow1ID, w.EmpRow2ID, w.EmpRow3ID, w.EmpRow4ID) <> '') x ON x.MRowID = d.MRowID
       LEFT JOIN HR_tblEmpList h ON h.EmpRowID = x.EmpRowID
       LEFT JOIN CL_tblObjectList o ON o.ObjectID = d.DepartID
-     WHERE YP_fnPick(TransID, d.TransID) AND d.WorkDate BETWEEN Date1 AND Date2 AND YP_fnPick(DepartID, d.DepartID)
-       AND YP_fnPick(MacCateID, d.MacCateID) AND YP_fnPick(ProdLineID, x.ProdLineID) AND YP_fnPick(ShiftCode, d.ShiftCode)
+     WHERE YP_fnPick(SessionID, '', TransID, d.TransID) AND d.WorkDate BETWEEN Date1 AND Date2
+       AND YP_fnPick(SessionID, 'ADD', DepartID, d.DepartID) AND YP_fnPick(SessionID, 'EMC', MacCateID, d.MacCateID)
+       AND YP_fnPick(SessionID, 'EMG', ProdLineID, x.ProdLineID) AND YP_fnPick(SessionID, '', ShiftCode, d.ShiftCode)
      ORDER BY d.WorkDate, x.ProdLineID, x.ShiftSub, h.EmpID;
 END //
 
 CREATE PROCEDURE YP_rpt31Yarn(IN SessionID VARCHAR(50), IN WorkDate DATE, IN DepartID VARCHAR(50), IN MacCateID VARCHAR(50), IN ModelID VARCHAR(50), IN ProdLineID VARCHAR(50), IN MachineID VARCHAR(50), IN ShiftCode VARCHAR(10), IN ItemID VARCHAR(50), IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    CALL YP_spRptWork('YPY', WorkDate, WorkDate, DepartID, MacCateID, ModelID, ProdLineID, MachineID, ShiftCode, ItemID);
+    CALL YP_spRptWork(SessionID, 'YPY', WorkDate, WorkDate, DepartID, MacCateID, ModelID, ProdLineID, MachineID, ShiftCode, ItemID, '');
     CALL YP_spOut(OutputName, 'tmp31Yarn', IsReturn);
 END //
 
 CREATE PROCEDURE YP_rpt32Yarn(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(50), IN MacCateID VARCHAR(50), IN ModelID VARCHAR(50), IN ProdLineID VARCHAR(50), IN MachineID VARCHAR(50), IN ShiftCode VARCHAR(10), IN ItemID VARCHAR(50), IN OutputName VARCHAR(100))
 BEGIN
-    CALL YP_spRptEmp('YPY', Date1, Date2, DepartID, MacCateID, ProdLineID, ShiftCode);
+    CALL YP_spRptEmp(SessionID, 'YPY', Date1, Date2, DepartID, MacCateID, ProdLineID, ShiftCode);
     CALL YP_spOut(OutputName, 'tmp32Yarn2', 0);
-    CALL YP_spRptWork('YPY', Date1, Date2, DepartID, MacCateID, ModelID, ProdLineID, MachineID, ShiftCode, ItemID);
+    CALL YP_spRptWork(SessionID, 'YPY', Date1, Date2, DepartID, MacCateID, ModelID, ProdLineID, MachineID, ShiftCode, ItemID, '');
     CALL YP_spOut(OutputName, 'tmp32Yarn1', 0);
 END //
 
 CREATE PROCEDURE YP_rpt31Weave(IN SessionID VARCHAR(50), IN WorkDate DATE, IN DepartID VARCHAR(50), IN MacCateID VARCHAR(50), IN ModelID VARCHAR(50), IN ProdLineID VARCHAR(50), IN MachineID VARCHAR(50), IN ShiftCode VARCHAR(10), IN ItemID VARCHAR(50), IN iFilter TINYINT UNSIGNED, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    CALL YP_spRptWork('YPW', WorkDate, WorkDate, DepartID, MacCateID, ModelID, ProdLineID, MachineID, ShiftCode, ItemID);
+    CALL YP_spRptWork(SessionID, 'YPW', WorkDate, WorkDate, DepartID, MacCateID, ModelID, ProdLineID, MachineID, ShiftCode, ItemID, '');
+    -- iFilter 2: only the machines whose shift schedule changes item.
+    DELETE o FROM YP_tmpOut o
+     WHERE IFNULL(iFilter, 1) = 2 AND (SELECT COUNT(DISTINCT f.FItemID) FROM YP_tblDailyList d JOIN YP_tblDailySche s ON s.MRowID = d.MRowID
+                                         JOIN MM_tblOrderF f ON f.RowID = s.MOfRowID
+                                        WHERE d.TransID = 'YPW' AND d.WorkDate = o.WorkDate AND d.ShiftCode = o.ShiftCode
+                                          AND d.DepartID = o.DepartID AND d.MacCateID = o.MacCateID AND s.MachineID = o.MachineID) < 2;
     CALL YP_spOut(OutputName, 'tmp31Weave1', IsReturn);
-    CALL YP_spRptEmp('YPW', WorkDate, WorkDate, DepartID, MacCateID, ProdLineID, ShiftCode);
+    CALL YP_spRptEmp(SessionID, 'YPW', WorkDate, WorkDate, DepartID, MacCateID, ProdLineID, ShiftCode);
     CALL YP_spOut(OutputName, 'tmp31Weave2', 0);
 END //
 
 CREATE PROCEDURE YP_rpt32Weave(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(50), IN MacCateID VARCHAR(50), IN ModelID VARCHAR(50), IN ProdLineID VARCHAR(50), IN MachineID VARCHAR(50), IN ShiftCode VARCHAR(10), IN ItemID VARCHAR(50), IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    CALL YP_spRptEmp('YPW', Date1, Date2, DepartID, MacCateID, ProdLineID, ShiftCode);
+    CALL YP_spRptEmp(SessionID, 'YPW', Date1, Date2, DepartID, MacCateID, ProdLineID, ShiftCode);
     CALL YP_spOut(OutputName, 'tmp32Weave2', 0);
-    CALL YP_spRptWork('YPW', Date1, Date2, DepartID, MacCateID, ModelID, ProdLineID, MachineID, ShiftCode, ItemID);
+    CALL YP_spRptWork(SessionID, 'YPW', Date1, Date2, DepartID, MacCateID, ModelID, ProdLineID, MachineID, ShiftCode, ItemID, '');
     CALL YP_spOut(OutputName, 'tmp32Weave1', IsReturn);
 END //
 
 CREATE PROCEDURE YP_rpt31Coated(IN SessionID VARCHAR(50), IN WorkDate DATE, IN DepartID VARCHAR(50), IN MacCateID VARCHAR(50), IN ModelID VARCHAR(50), IN ProdLineID VARCHAR(50), IN MachineID VARCHAR(50), IN ShiftCode VARCHAR(10), IN ItemID VARCHAR(50), IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    CALL YP_spRptWork('YPC', WorkDate, WorkDate, DepartID, MacCateID, ModelID, ProdLineID, MachineID, ShiftCode, ItemID);
+    CALL YP_spRptWork(SessionID, 'YPC', WorkDate, WorkDate, DepartID, MacCateID, ModelID, ProdLineID, MachineID, ShiftCode, ItemID, '');
     CALL YP_spOut(OutputName, 'tmp31Coated', IsReturn);
 END //
 
 CREATE PROCEDURE YP_rpt32Coated(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(50), IN MacCateID VARCHAR(50), IN ModelID VARCHAR(50), IN ProdLineID VARCHAR(50), IN MachineID VARCHAR(50), IN ShiftCode VARCHAR(10), IN ItemID VARCHAR(50), IN OutputName VARCHAR(100))
 BEGIN
-    CALL YP_spRptEmp('YPC', Date1, Date2, DepartID, MacCateID, ProdLineID, ShiftCode);
+    CALL YP_spRptEmp(SessionID, 'YPC', Date1, Date2, DepartID, MacCateID, ProdLineID, ShiftCode);
     CALL YP_spOut(OutputName, 'tmp32Coated2', 0);
-    CALL YP_spRptWork('YPC', Date1, Date2, DepartID, MacCateID, ModelID, ProdLineID, MachineID, ShiftCode, ItemID);
+    CALL YP_spRptWork(SessionID, 'YPC', Date1, Date2, DepartID, MacCateID, ModelID, ProdLineID, MachineID, ShiftCode, ItemID, '');
     CALL YP_spOut(OutputName, 'tmp32Coated1', 0);
 END //
 
 CREATE PROCEDURE YP_rpt31Flexo(IN SessionID VARCHAR(50), IN WorkDate DATE, IN DepartID VARCHAR(50), IN MacCateID VARCHAR(50), IN ModelID VARCHAR(50), IN ProdLineID VARCHAR(50), IN MachineID VARCHAR(50), IN ShiftCode VARCHAR(10), IN ItemID VARCHAR(50), IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    CALL YP_spRptWork('YPF', WorkDate, WorkDate, DepartID, MacCateID, ModelID, ProdLineID, MachineID, ShiftCode, ItemID);
+    CALL YP_spRptWork(SessionID, 'YPF', WorkDate, WorkDate, DepartID, MacCateID, ModelID, ProdLineID, MachineID, ShiftCode, ItemID, '');
     CALL YP_spOut(OutputName, 'tmp31Flexo', IsReturn);
 END //
 
 CREATE PROCEDURE YP_rpt32Flexo(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(50), IN MacCateID VARCHAR(50), IN ModelID VARCHAR(50), IN ProdLineID VARCHAR(50), IN MachineID VARCHAR(50), IN ShiftCode VARCHAR(10), IN ItemID VARCHAR(50), IN OutputName VARCHAR(100))
 BEGIN
-    CALL YP_spRptWork('YPF', Date1, Date2, DepartID, MacCateID, ModelID, ProdLineID, MachineID, ShiftCode, ItemID);
+    CALL YP_spRptWork(SessionID, 'YPF', Date1, Date2, DepartID, MacCateID, ModelID, ProdLineID, MachineID, ShiftCode, ItemID, '');
     CALL YP_spOut(OutputName, 'tmp32Flexo', 0);
-    CALL YP_spRptEmp('YPF', Date1, Date2, DepartID, MacCateID, ProdLineID, ShiftCode);
+    CALL YP_spRptEmp(SessionID, 'YPF', Date1, Date2, DepartID, MacCateID, ProdLineID, ShiftCode);
     CALL YP_spOut(OutputName, 'tmp32Flexo2', 0);
-    CALL YP_spRptWork('YPF', Date1, Date2, DepartID, MacCateID, ModelID, ProdLineID, MachineID, ShiftCode, ItemID);
+    CALL YP_spRptWork(SessionID, 'YPF', Date1, Date2, DepartID, MacCateID, ModelID, ProdLineID, MachineID, ShiftCode, ItemID, '');
     CALL YP_spOut(OutputName, 'tmp32Flexo1', 0);
 END //
 
 CREATE PROCEDURE YP_rpt31Mbrane(IN SessionID VARCHAR(50), IN WorkDate DATE, IN DepartID VARCHAR(50), IN MacCateID VARCHAR(50), IN ModelID VARCHAR(50), IN ProdLineID VARCHAR(50), IN MachineID VARCHAR(50), IN ShiftCode VARCHAR(10), IN ItemID VARCHAR(50), IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    CALL YP_spRptWork('YPM', WorkDate, WorkDate, DepartID, MacCateID, ModelID, ProdLineID, MachineID, ShiftCode, ItemID);
+    CALL YP_spRptWork(SessionID, 'YPM', WorkDate, WorkDate, DepartID, MacCateID, ModelID, ProdLineID, MachineID, ShiftCode, ItemID, '');
     CALL YP_spOut(OutputName, 'tmp31Mbrane', IsReturn);
 END //
 
 CREATE PROCEDURE YP_rpt32Mbrane(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(50), IN MacCateID VARCHAR(50), IN ModelID VARCHAR(50), IN ProdLineID VARCHAR(50), IN MachineID VARCHAR(50), IN ShiftCode VARCHAR(10), IN ItemID VARCHAR(50), IN OutputName VARCHAR(100))
 BEGIN
-    CALL YP_spRptEmp('YPM', Date1, Date2, DepartID, MacCateID, ProdLineID, ShiftCode);
+    CALL YP_spRptEmp(SessionID, 'YPM', Date1, Date2, DepartID, MacCateID, ProdLineID, ShiftCode);
     CALL YP_spOut(OutputName, 'tmp32Mbrane2', 0);
-    CALL YP_spRptWork('YPM', Date1, Date2, DepartID, MacCateID, ModelID, ProdLineID, MachineID, ShiftCode, ItemID);
+    CALL YP_spRptWork(SessionID, 'YPM', Date1, Date2, DepartID, MacCateID, ModelID, ProdLineID, MachineID, ShiftCode, ItemID, '');
     CALL YP_spOut(OutputName, 'tmp32Mbrane1', 0);
 END //
 
 CREATE PROCEDURE YP_rpt31Split(IN SessionID VARCHAR(50), IN WorkDate DATE, IN DepartID VARCHAR(50), IN MacCateID VARCHAR(50), IN ModelID VARCHAR(50), IN ProdLineID VARCHAR(50), IN MachineID VARCHAR(50), IN ShiftCode VARCHAR(10), IN ItemID VARCHAR(50), IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    CALL YP_spRptWork('YPS', WorkDate, WorkDate, DepartID, MacCateID, ModelID, ProdLineID, MachineID, ShiftCode, ItemID);
+    CALL YP_spRptWork(SessionID, 'YPS', WorkDate, WorkDate, DepartID, MacCateID, ModelID, ProdLineID, MachineID, ShiftCode, ItemID, '');
     CALL YP_spOut(OutputName, 'tmp31Split', IsReturn);
 END //
 
 CREATE PROCEDURE YP_rpt32Split(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(50), IN MacCateID VARCHAR(50), IN ModelID VARCHAR(50), IN ProdLineID VARCHAR(50), IN MachineID VARCHAR(50), IN ShiftCode VARCHAR(10), IN ItemID VARCHAR(50), IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    CALL YP_spRptEmp('YPS', Date1, Date2, DepartID, MacCateID, ProdLineID, ShiftCode);
+    CALL YP_spRptEmp(SessionID, 'YPS', Date1, Date2, DepartID, MacCateID, ProdLineID, ShiftCode);
     CALL YP_spOut(OutputName, 'tmp32Split2', 0);
-    CALL YP_spRptWork('YPS', Date1, Date2, DepartID, MacCateID, ModelID, ProdLineID, MachineID, ShiftCode, ItemID);
+    CALL YP_spRptWork(SessionID, 'YPS', Date1, Date2, DepartID, MacCateID, ModelID, ProdLineID, MachineID, ShiftCode, ItemID, '');
     CALL YP_spOut(OutputName, 'tmp32Split1', IsReturn);
 END //
 
 CREATE PROCEDURE YP_rpt31Ended(IN SessionID VARCHAR(50), IN WorkDate DATE, IN DepartID VARCHAR(50), IN MacCateID VARCHAR(50), IN ModelID VARCHAR(50), IN ProdLineID VARCHAR(50), IN MachineID VARCHAR(50), IN ShiftCode VARCHAR(10), IN ItemID VARCHAR(50), IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    CALL YP_spRptWork('YPE', WorkDate, WorkDate, DepartID, MacCateID, ModelID, ProdLineID, MachineID, ShiftCode, ItemID);
+    CALL YP_spRptWork(SessionID, 'YPE', WorkDate, WorkDate, DepartID, MacCateID, ModelID, ProdLineID, MachineID, ShiftCode, ItemID, '');
     CALL YP_spOut(OutputName, 'tmp31Ended', IsReturn);
 END //
 
 CREATE PROCEDURE YP_rpt32Ended(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(50), IN MacCateID VARCHAR(50), IN ModelID VARCHAR(50), IN ProdLineID VARCHAR(50), IN MachineID VARCHAR(50), IN ShiftCode VARCHAR(10), IN ItemID VARCHAR(50), IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    CALL YP_spRptEmp('YPE', Date1, Date2, DepartID, MacCateID, ProdLineID, ShiftCode);
+    CALL YP_spRptEmp(SessionID, 'YPE', Date1, Date2, DepartID, MacCateID, ProdLineID, ShiftCode);
     CALL YP_spOut(OutputName, 'tmp32Ended2', 0);
-    CALL YP_spRptWork('YPE', Date1, Date2, DepartID, MacCateID, ModelID, ProdLineID, MachineID, ShiftCode, ItemID);
+    CALL YP_spRptWork(SessionID, 'YPE', Date1, Date2, DepartID, MacCateID, ModelID, ProdLineID, MachineID, ShiftCode, ItemID, '');
     CALL YP_spOut(OutputName, 'tmp32Ended1', IsReturn);
 END //
 
 CREATE PROCEDURE YP_rpt31Package(IN SessionID VARCHAR(50), IN WorkDate DATE, IN DepartID VARCHAR(50), IN MacCateID VARCHAR(50), IN ModelID VARCHAR(50), IN ProdLineID VARCHAR(50), IN MachineID VARCHAR(50), IN SOID VARCHAR(50), IN ShiftCode VARCHAR(10), IN ItemID VARCHAR(50), IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    CALL YP_spRptWork('YPP', WorkDate, WorkDate, DepartID, MacCateID, ModelID, ProdLineID, MachineID, ShiftCode, ItemID);
+    CALL YP_spRptWork(SessionID, 'YPP', WorkDate, WorkDate, DepartID, MacCateID, ModelID, ProdLineID, MachineID, ShiftCode, ItemID, SOID);
     CALL YP_spOut(OutputName, 'tmp31Package', IsReturn);
 END //
 
 CREATE PROCEDURE YP_rpt32Package(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(50), IN MacCateID VARCHAR(50), IN ModelID VARCHAR(50), IN ProdLineID VARCHAR(50), IN MachineID VARCHAR(50), IN ShiftCode VARCHAR(10), IN ItemID VARCHAR(50), IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    CALL YP_spRptEmp('YPP', Date1, Date2, DepartID, MacCateID, ProdLineID, ShiftCode);
+    CALL YP_spRptEmp(SessionID, 'YPP', Date1, Date2, DepartID, MacCateID, ProdLineID, ShiftCode);
     CALL YP_spOut(OutputName, 'tmp32Package2', 0);
-    CALL YP_spRptWork('YPP', Date1, Date2, DepartID, MacCateID, ModelID, ProdLineID, MachineID, ShiftCode, ItemID);
+    CALL YP_spRptWork(SessionID, 'YPP', Date1, Date2, DepartID, MacCateID, ModelID, ProdLineID, MachineID, ShiftCode, ItemID, '');
     CALL YP_spOut(OutputName, 'tmp32Package1', IsReturn);
 END //
 
 CREATE PROCEDURE YP_rpt31Recycle(IN SessionID VARCHAR(50), IN WorkDate DATE, IN DepartID VARCHAR(50), IN MacCateID VARCHAR(50), IN ModelID VARCHAR(50), IN ProdLineID VARCHAR(50), IN MachineID VARCHAR(50), IN ShiftCode VARCHAR(10), IN ItemID VARCHAR(50), IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    CALL YP_spRptWork('YPR', WorkDate, WorkDate, DepartID, MacCateID, ModelID, ProdLineID, MachineID, ShiftCode, ItemID);
+    CALL YP_spRptWork(SessionID, 'YPR', WorkDate, WorkDate, DepartID, MacCateID, ModelID, ProdLineID, MachineID, ShiftCode, ItemID, '');
     CALL YP_spOut(OutputName, 'tmp31Recycle', IsReturn);
 END //
 
 CREATE PROCEDURE YP_rpt32Recycle(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(50), IN MacCateID VARCHAR(50), IN ModelID VARCHAR(50), IN ProdLineID VARCHAR(50), IN MachineID VARCHAR(50), IN ShiftCode VARCHAR(10), IN ItemID VARCHAR(50), IN OutputName VARCHAR(100))
 BEGIN
-    CALL YP_spRptWork('YPR', Date1, Date2, DepartID, MacCateID, ModelID, ProdLineID, MachineID, ShiftCode, ItemID);
+    CALL YP_spRptWork(SessionID, 'YPR', Date1, Date2, DepartID, MacCateID, ModelID, ProdLineID, MachineID, ShiftCode, ItemID, '');
     CALL YP_spOut(OutputName, 'tmp32Recycle', 0);
-    CALL YP_spRptEmp('YPR', Date1, Date2, DepartID, MacCateID, ProdLineID, ShiftCode);
+    CALL YP_spRptEmp(SessionID, 'YPR', Date1, Date2, DepartID, MacCateID, ProdLineID, ShiftCode);
     CALL YP_spOut(OutputName, 'tmp32Recycle2', 0);
-    CALL YP_spRptWork('YPR', Date1, Date2, DepartID, MacCateID, ModelID, ProdLineID, MachineID, ShiftCode, ItemID);
+    CALL YP_spRptWork(SessionID, 'YPR', Date1, Date2, DepartID, MacCateID, ModelID, ProdLineID, MachineID, ShiftCode, ItemID, '');
     CALL YP_spOut(OutputName, 'tmp32Recycle1', 0);
 END //
 

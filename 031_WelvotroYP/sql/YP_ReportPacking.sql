@@ -1,6 +1,6 @@
 -- YP's container reports on the labels that the scales weighed (SS_tblIdentityList) and packed into a container (ContNo):
 -- 71 the packages weighed once, 72 the pallets weighed again with their packages (ParentID), 73 the container's sum by order and item.
--- A container, sales order (its number or row) or item of '', '%' or '<LISTED>' takes every one.
+-- A container, sales order (its number or row) or item of '' or '%' takes every one, else its code or pattern.
 
 DELIMITER //
 
@@ -20,8 +20,8 @@ BEGIN
       LEFT JOIN CL_tblObjectList ob ON ob.ObjectID = c.ObjectID
       LEFT JOIN SM_tblOrder o ON o.MRowID = l.SORowID
       LEFT JOIN CL_tblItemList i ON i.ItemID = l.ItemID
-     WHERE l.ContNo <> '' AND YP_fnPick(ContNo, l.ContNo) AND (YP_fnPick(EntrySO, IFNULL(o.OrderID, '')) OR EntrySO = l.SORowID)
-       AND YP_fnPick(ItemSO, l.ItemID);
+     WHERE l.ContNo <> '' AND YP_fnPick('', 'SSCN', ContNo, l.ContNo) AND (YP_fnPick('', 'SO', EntrySO, IFNULL(o.OrderID, '')) OR EntrySO = l.SORowID)
+       AND YP_fnPick('', 'CLI', ItemSO, l.ItemID);
 END //
 
 CREATE PROCEDURE YP_rpt71Packing(IN ContNo VARCHAR(50), IN EntrySO VARCHAR(50), IN ItemSO VARCHAR(50), IN OutputName VARCHAR(100))

@@ -5,8 +5,8 @@
 
 DELIMITER //
 
--- The wage lines of TransID from Date1 to Date2 into YP_tmpOut.
-CREATE PROCEDURE YP_spRptWage(IN TransID VARCHAR(10), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(50), IN ProdLineID VARCHAR(50),
+-- The wage lines of TransID from Date1 to Date2 into YP_tmpOut, of the codes and the machines' branches picked under SessionID.
+CREATE PROCEDURE YP_spRptWage(IN SessionID VARCHAR(50), IN TransID VARCHAR(10), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(50), IN ProdLineID VARCHAR(50),
     IN EmpID VARCHAR(50))
 BEGIN
     DROP TEMPORARY TABLE IF EXISTS YP_tmpOut;
@@ -22,16 +22,17 @@ BEGIN
       LEFT JOIN CL_tblObjectList o ON o.ObjectID = d.DepartID
       LEFT JOIN CL_tblItemList i ON i.ItemID = w.ViewI3ID
       LEFT JOIN HR_tblEmpList h ON h.EmpRowID = c.EmpRowID
-     WHERE YP_fnPick(TransID, c.TransID) AND c.WorkDate BETWEEN Date1 AND Date2 AND YP_fnPick(DepartID, IFNULL(d.DepartID, ''))
-       AND YP_fnPick(ProdLineID, IFNULL(m.ProdLineID, '')) AND YP_fnPick(EmpID, IFNULL(h.EmpID, ''))
+     WHERE YP_fnPick(SessionID, '', TransID, c.TransID) AND c.WorkDate BETWEEN Date1 AND Date2
+       AND YP_fnPick(SessionID, 'ADD', DepartID, IFNULL(d.DepartID, '')) AND YP_fnPick(SessionID, 'EMG', ProdLineID, IFNULL(m.ProdLineID, ''))
+       AND YP_fnPick(SessionID, 'HRE', EmpID, IFNULL(h.EmpID, '')) AND EV_fnBranchPicked(SessionID, IFNULL(m.BranchID, ''))
      ORDER BY c.WorkDate, h.EmpID, c.MachineID;
 END //
 
 -- The wage by worker (Kind 33) or by worker and day (39).
-CREATE PROCEDURE YP_spRptWageSum(IN TransID VARCHAR(10), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(50), IN EmpID VARCHAR(50),
+CREATE PROCEDURE YP_spRptWageSum(IN SessionID VARCHAR(50), IN TransID VARCHAR(10), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(50), IN EmpID VARCHAR(50),
     IN ByDay BOOLEAN)
 BEGIN
-    CALL YP_spRptWage(TransID, Date1, Date2, DepartID, '', EmpID);
+    CALL YP_spRptWage(SessionID, TransID, Date1, Date2, DepartID, '', EmpID);
     DROP TEMPORARY TABLE IF EXISTS YP_tmpSum;
     CREATE TEMPORARY TABLE YP_tmpSum AS
     SELECT IF(ByDay, o.WorkDate, NULL) AS WorkDate, o.DepartID, MAX(o.DepartName) AS DepartName, o.EmpID, MAX(o.EmpName) AS EmpName,
@@ -45,37 +46,47 @@ END //
 CREATE PROCEDURE YP_rpt33Group(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(50), IN EmpID VARCHAR(50),
     IN IsReturn BOOLEAN, IN TransID VARCHAR(10), IN OutputName VARCHAR(100))
 BEGIN
-    CALL YP_spRptWageSum(TransID, Date1, Date2, DepartID, EmpID, 0);
+    CALL YP_spRptWageSum(SessionID, TransID, Date1, Date2, DepartID, EmpID, 0);
     CALL YP_spOut(OutputName, 'tmp33Group', IsReturn);
 END //
 
 CREATE PROCEDURE YP_rpt33Ended(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(50), IN ModelID VARCHAR(50),
     IN ProdLineID VARCHAR(50), IN MachineID VARCHAR(50), IN ItemID VARCHAR(50), IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    CALL YP_spRptWork('YPE', Date1, Date2, DepartID, '', ModelID, ProdLineID, MachineID, '', ItemID);
+    CALL YP_spRptWork(SessionID, 'YPE', Date1, Date2, DepartID, '', ModelID, ProdLineID, MachineID, '', ItemID, '');
     CALL YP_spOut(OutputName, 'tmp33Ended1', IsReturn);
 END //
 
 CREATE PROCEDURE YP_rpt36Group(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN ProdLineID VARCHAR(50), IN DepartID VARCHAR(50),
     IN EmpID VARCHAR(50), IN IsReturn BOOLEAN, IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN OutputName VARCHAR(100))
 BEGIN
-    CALL YP_spRptWage(TransID, Date1, Date2, DepartID, ProdLineID, EmpID);
+    CALL YP_spRptWage(SessionID, TransID, Date1, Date2, DepartID, ProdLineID, EmpID);
     CALL YP_spOut(OutputName, 'tmp36Group', IsReturn);
 END //
 
 CREATE PROCEDURE YP_rpt36Weave(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN ProdLineID VARCHAR(50), IN DepartID VARCHAR(50),
     IN EmpID VARCHAR(50), IN UserID VARCHAR(20), IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    CALL YP_spRptWage('YPW', Date1, Date2, DepartID, ProdLineID, EmpID);
+    CALL YP_spRptWage(SessionID, 'YPW', Date1, Date2, DepartID, ProdLineID, EmpID);
     CALL YP_spOut(OutputName, 'tmp36Weave', IsReturn);
+END //
+
+-- Keeps the wage lines in YP_tmpOut of the machines' categories and models, the machines, shifts and items picked.
+CREATE PROCEDURE YP_spRptWageMac(IN SessionID VARCHAR(50), IN MacCateID VARCHAR(50), IN ModelID VARCHAR(50), IN MachineID VARCHAR(50),
+    IN ShiftCode VARCHAR(10), IN ItemID VARCHAR(50))
+BEGIN
+    DELETE o FROM YP_tmpOut o LEFT JOIN EM_tblMachine m ON m.MachineID = o.MachineID LEFT JOIN EM_tblModel l ON l.ModelID = m.ModelID
+     WHERE NOT (YP_fnPick(SessionID, 'EMC', MacCateID, IFNULL(l.MacCateID, '')) AND YP_fnPick(SessionID, 'EML', ModelID, IFNULL(m.ModelID, ''))
+                AND YP_fnPick(SessionID, 'EEL', MachineID, o.MachineID) AND YP_fnPick(SessionID, 'CLI', ItemID, o.ItemID)
+                AND YP_fnPick(SessionID, '', ShiftCode, LEFT(o.ShiftSub, 2)));
 END //
 
 CREATE PROCEDURE YP_rpt36Ended(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(50), IN EmpID VARCHAR(50),
     IN MacCateID VARCHAR(50), IN ModelID VARCHAR(50), IN ProdLineID VARCHAR(50), IN MachineID VARCHAR(50), IN ShiftCode VARCHAR(10),
     IN ItemID VARCHAR(50), IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    CALL YP_spRptWage('YPE', Date1, Date2, DepartID, ProdLineID, EmpID);
-    DELETE o FROM YP_tmpOut o WHERE NOT (YP_fnPick(MachineID, o.MachineID) AND YP_fnPick(ItemID, o.ItemID) AND YP_fnPick(ShiftCode, LEFT(o.ShiftSub, 2)));
+    CALL YP_spRptWage(SessionID, 'YPE', Date1, Date2, DepartID, ProdLineID, EmpID);
+    CALL YP_spRptWageMac(SessionID, MacCateID, ModelID, MachineID, ShiftCode, ItemID);
     CALL YP_spOut(OutputName, 'tmp36Ended1', IsReturn);
 END //
 
@@ -83,8 +94,8 @@ CREATE PROCEDURE YP_rpt36Package(IN SessionID VARCHAR(50), IN Date1 DATE, IN Dat
     IN MacCateID VARCHAR(50), IN ModelID VARCHAR(50), IN ProdLineID VARCHAR(50), IN MachineID VARCHAR(50), IN ShiftCode VARCHAR(10),
     IN ItemID VARCHAR(50), IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    CALL YP_spRptWage('YPP', Date1, Date2, DepartID, ProdLineID, EmpID);
-    DELETE o FROM YP_tmpOut o WHERE NOT (YP_fnPick(MachineID, o.MachineID) AND YP_fnPick(ItemID, o.ItemID) AND YP_fnPick(ShiftCode, LEFT(o.ShiftSub, 2)));
+    CALL YP_spRptWage(SessionID, 'YPP', Date1, Date2, DepartID, ProdLineID, EmpID);
+    CALL YP_spRptWageMac(SessionID, MacCateID, ModelID, MachineID, ShiftCode, ItemID);
     CALL YP_spOut(OutputName, 'tmp36Package1', IsReturn);
 END //
 
@@ -92,43 +103,43 @@ CREATE PROCEDURE YP_rpt36Split(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2
     IN MacCateID VARCHAR(50), IN ModelID VARCHAR(50), IN ProdLineID VARCHAR(50), IN MachineID VARCHAR(50), IN ShiftCode VARCHAR(10),
     IN ItemID VARCHAR(50), IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    CALL YP_spRptWage('YPS', Date1, Date2, DepartID, ProdLineID, EmpID);
-    DELETE o FROM YP_tmpOut o WHERE NOT (YP_fnPick(MachineID, o.MachineID) AND YP_fnPick(ItemID, o.ItemID) AND YP_fnPick(ShiftCode, LEFT(o.ShiftSub, 2)));
+    CALL YP_spRptWage(SessionID, 'YPS', Date1, Date2, DepartID, ProdLineID, EmpID);
+    CALL YP_spRptWageMac(SessionID, MacCateID, ModelID, MachineID, ShiftCode, ItemID);
     CALL YP_spOut(OutputName, 'tmp36Split1', IsReturn);
 END //
 
 CREATE PROCEDURE YP_rpt39Group(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(50), IN EmpID VARCHAR(50),
     IN TransID VARCHAR(10), IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    CALL YP_spRptWageSum(TransID, Date1, Date2, DepartID, EmpID, 1);
+    CALL YP_spRptWageSum(SessionID, TransID, Date1, Date2, DepartID, EmpID, 1);
     CALL YP_spOut(OutputName, 'tmp39Group', IsReturn);
 END //
 
 CREATE PROCEDURE YP_rpt39Ended(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(50), IN EmpID VARCHAR(50),
     IN TransID VARCHAR(10), IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    CALL YP_spRptWageSum(TransID, Date1, Date2, DepartID, EmpID, 1);
+    CALL YP_spRptWageSum(SessionID, TransID, Date1, Date2, DepartID, EmpID, 1);
     CALL YP_spOut(OutputName, 'tmp39Weave', IsReturn);
 END //
 
 CREATE PROCEDURE YP_rpt39Package(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(50), IN EmpID VARCHAR(50),
     IN TransID VARCHAR(10), IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    CALL YP_spRptWageSum(TransID, Date1, Date2, DepartID, EmpID, 1);
+    CALL YP_spRptWageSum(SessionID, TransID, Date1, Date2, DepartID, EmpID, 1);
     CALL YP_spOut(OutputName, 'tmp39Weave', IsReturn);
 END //
 
 CREATE PROCEDURE YP_rpt39Split(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(50), IN EmpID VARCHAR(50),
     IN TransID VARCHAR(10), IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    CALL YP_spRptWageSum(TransID, Date1, Date2, DepartID, EmpID, 1);
+    CALL YP_spRptWageSum(SessionID, TransID, Date1, Date2, DepartID, EmpID, 1);
     CALL YP_spOut(OutputName, 'tmp39Weave', IsReturn);
 END //
 
 CREATE PROCEDURE YP_rpt39Weave(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(50), IN EmpID VARCHAR(50),
     IN TransID VARCHAR(10), IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    CALL YP_spRptWageSum(TransID, Date1, Date2, DepartID, EmpID, 1);
+    CALL YP_spRptWageSum(SessionID, TransID, Date1, Date2, DepartID, EmpID, 1);
     CALL YP_spOut(OutputName, 'tmp39Weave', IsReturn);
 END //
 
@@ -154,9 +165,11 @@ BEGIN
       LEFT JOIN HR_tblEmpList h ON h.EmpRowID = e.EmpRowID
       LEFT JOIN CL_tblObjectList o ON o.ObjectID = s.DepartID
       LEFT JOIN CL_tblItemList i ON i.ItemID = d.ItemID
-     WHERE s.MenuID LIKE CONCAT(TransID, '%') AND s.WorkDate BETWEEN Date1 AND Date2 AND YP_fnPick(DepartID, s.DepartID)
-       AND YP_fnPick(EmpID, IFNULL(h.EmpID, '')) AND YP_fnPick(SeriesID, d.SeriesID) AND YP_fnPick(ProductID, d.ItemID)
-       AND YP_fnPick(StepID, d.StepID)
+      LEFT JOIN EM_tblMachine m ON m.MachineID = d.MachineID
+     WHERE s.MenuID LIKE CONCAT(TransID, '%') AND s.WorkDate BETWEEN Date1 AND Date2 AND YP_fnPick(SessionID, 'ADD', DepartID, s.DepartID)
+       AND YP_fnPick(SessionID, 'HRE', EmpID, IFNULL(h.EmpID, '')) AND YP_fnPick(SessionID, 'CLID', SeriesID, d.SeriesID)
+       AND YP_fnPick(SessionID, 'CLI', ProductID, d.ItemID) AND YP_fnPick(SessionID, 'CLXMJ', StepID, d.StepID)
+       AND EV_fnBranchPicked(SessionID, IFNULL(m.BranchID, ''))
      ORDER BY s.WorkDate, s.DepartID, d.MachineID, h.EmpID;
     CALL YP_spOut(OutputName, 'tmp37Other', IsReturn);
 END //
@@ -165,14 +178,14 @@ END //
 CREATE PROCEDURE YP_rpt38Group(IN SessionID VARCHAR(50), IN TransID VARCHAR(10), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(50),
     IN MacCateID VARCHAR(50), IN MachineID VARCHAR(50), IN ShiftCode VARCHAR(10), IN ItemID VARCHAR(50), IN OutputName VARCHAR(100))
 BEGIN
-    CALL YP_spRptWork(TransID, Date1, Date2, DepartID, MacCateID, '', '', MachineID, ShiftCode, ItemID);
+    CALL YP_spRptWork(SessionID, TransID, Date1, Date2, DepartID, MacCateID, '', '', MachineID, ShiftCode, ItemID, '');
     CALL YP_spOut(OutputName, 'tmp38Group', 0);
 END //
 
 CREATE PROCEDURE YP_rpt38Ended(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(50), IN ItemID VARCHAR(50),
     IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    CALL YP_spRptWork('YPE', Date1, Date2, DepartID, '', '', '', '', '', ItemID);
+    CALL YP_spRptWork(SessionID, 'YPE', Date1, Date2, DepartID, '', '', '', '', '', ItemID, '');
     CALL YP_spOut(OutputName, 'tmp38Ended1', IsReturn);
 END //
 

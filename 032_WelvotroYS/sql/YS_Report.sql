@@ -10,6 +10,12 @@ CREATE FUNCTION YS_fnIn(SessionID VARCHAR(50), ListID VARCHAR(20), Val VARCHAR(1
                 WHEN LOWER(Val) = '<listed>' THEN EXISTS (SELECT 1 FROM CZ_tblPrintListed l WHERE l.SessionID = SessionID AND l.ListID = ListID AND l.PrintID = Code)
                 ELSE Code LIKE REPLACE(Val, '*', '%') END //
 
+-- Whether a PO number passes the customer and SO number boxes: those of the PO's cartons (a box scan carries only its PO).
+CREATE FUNCTION YS_fnPOPick(SessionID VARCHAR(50), ObjectID VARCHAR(100), SONo VARCHAR(50), PONo VARCHAR(50)) RETURNS BOOLEAN READS SQL DATA
+    RETURN (YS_fnIn(SessionID, 'YSO', ObjectID, '') AND IFNULL(SONo, '') = '')
+        OR EXISTS (SELECT 1 FROM YS_tblPackage p WHERE p.PONo = PONo AND p.PONo <> '' AND YS_fnIn(SessionID, 'YSO', ObjectID, p.ObjectID)
+                      AND (IFNULL(SONo, '') = '' OR p.SONo LIKE SONo)) //
+
 -- The session table YS_tmpOut written as z<OutputName>_YS_<TblName>.
 CREATE PROCEDURE YS_spOut(IN OutputName VARCHAR(100), IN TblName VARCHAR(50))
 BEGIN
@@ -37,7 +43,7 @@ END //
 
 -- The box scans of one kind (iTrans 2 in, 1 out) in the period: each scan (1, 2) and the sum by store and product (3).
 CREATE PROCEDURE YS_spBoxReport(IN Name VARCHAR(30), IN iTrans TINYINT, IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN StoreID VARCHAR(50),
-    IN Remark VARCHAR(200), IN OutputName VARCHAR(100))
+    IN Remark VARCHAR(200), IN OutputName VARCHAR(100), IN ObjectID VARCHAR(50), IN SONo VARCHAR(50), IN PONo VARCHAR(50))
 BEGIN
     DROP TEMPORARY TABLE IF EXISTS YS_tmpOut;
     CREATE TEMPORARY TABLE YS_tmpOut AS
@@ -49,7 +55,8 @@ BEGIN
       LEFT JOIN YS_tblItem i ON i.ItemID = s.ItemID LEFT JOIN YS_tblColor c ON c.ColorID = s.ColorID LEFT JOIN YS_tblSize z ON z.SizeID = s.SizeID
      WHERE s.PackID = '' AND s.iTrans = iTrans AND s.ScanDate >= Date1 AND s.ScanDate < DATE_ADD(Date2, INTERVAL 1 DAY)
        AND YS_fnIn(SessionID, 'YSS', StoreID, IF(iTrans = 1, s.StoreID1, s.StoreID2))
-       AND (IFNULL(Remark, '') = '' OR s.Remark LIKE CONCAT('%', Remark, '%'));
+       AND (IFNULL(Remark, '') = '' OR s.Remark LIKE CONCAT('%', Remark, '%'))
+       AND (IFNULL(PONo, '') = '' OR s.PONo LIKE PONo) AND YS_fnPOPick(SessionID, ObjectID, SONo, s.PONo);
     CALL YS_spOut(OutputName, CONCAT('tmp', Name, '1'));
     CALL YS_spOut(OutputName, CONCAT('tmp', Name, '2'));
     DROP TEMPORARY TABLE IF EXISTS YS_tmpSum;
@@ -65,13 +72,13 @@ END //
 CREATE PROCEDURE YS_rpt1Product(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN ObjectID VARCHAR(50), IN StoreID VARCHAR(50),
     IN SONo VARCHAR(50), IN PONo VARCHAR(50), IN Remark VARCHAR(200), IN OutputName VARCHAR(100))
 BEGIN
-    CALL YS_spBoxReport('1Product', 2, SessionID, Date1, Date2, StoreID, Remark, OutputName);
+    CALL YS_spBoxReport('1Product', 2, SessionID, Date1, Date2, StoreID, Remark, OutputName, ObjectID, SONo, PONo);
 END //
 
 CREATE PROCEDURE YS_rpt2Product(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN ObjectID VARCHAR(50), IN StoreID VARCHAR(50),
     IN SONo VARCHAR(50), IN PONo VARCHAR(50), IN Remark VARCHAR(200), IN OutputName VARCHAR(100))
 BEGIN
-    CALL YS_spBoxReport('2Product', 1, SessionID, Date1, Date2, StoreID, Remark, OutputName);
+    CALL YS_spBoxReport('2Product', 1, SessionID, Date1, Date2, StoreID, Remark, OutputName, ObjectID, SONo, PONo);
 END //
 
 -- The carton scans of one kind (iTrans 2 in, 1 out) in the period: each carton (1) and its lines (2, and 3 or 5: Item, Color, Size).
@@ -118,7 +125,7 @@ BEGIN
     CALL YS_spPackReport('4Package', 5, 1, SessionID, Date1, Date2, ObjectID, StoreID, SONo, PONo, PackingID, EntryID, Remark, OutputName);
 END //
 
--- The packing lists made in the period: each carton (1) and its lines (2, 3).
+-- The packing lists made in the period: each carton (1) and its lines (2, 3); the store a carton went out of (else is in).
 CREATE PROCEDURE YS_rpt5Packing(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN ObjectID VARCHAR(50), IN StoreID VARCHAR(50),
     IN PackingID VARCHAR(50), IN PONo VARCHAR(50), IN InvoiceNo VARCHAR(50), IN OutputName VARCHAR(100))
 BEGIN
@@ -133,6 +140,8 @@ BEGIN
       FROM YS_tblPacking g JOIN YS_tblPackingItem k ON k.MRowID = g.MRowID
       LEFT JOIN YS_tblPackage p ON p.PackID = k.PackID LEFT JOIN YS_tblObject o ON o.ObjectID = g.ObjectID
      WHERE g.CreatedDate >= Date1 AND g.CreatedDate < DATE_ADD(Date2, INTERVAL 1 DAY) AND YS_fnIn(SessionID, 'YSO', ObjectID, g.ObjectID)
+       AND YS_fnIn(SessionID, 'YSS', StoreID, IFNULL((SELECT s.StoreID1 FROM YS_tblScan s WHERE s.PackID = k.PackID AND s.iTrans = 1
+                                                      ORDER BY s.ScanDate DESC, s.RowID DESC LIMIT 1), YS_fnPackStore(k.PackID)))
        AND (IFNULL(PackingID, '') = '' OR g.MRowID LIKE PackingID) AND (IFNULL(PONo, '') = '' OR p.PONo LIKE PONo)
        AND (IFNULL(InvoiceNo, '') = '' OR g.InvoiceNo LIKE InvoiceNo);
     CALL YS_spOut(OutputName, 'tmp5Packing1');
@@ -171,7 +180,7 @@ BEGIN
     DROP TEMPORARY TABLE YS_tmpOut;
 END //
 
--- The cartons packed that no scan has put in a store yet (1, 2); IsReturn lists them.
+-- The cartons packed that no scan has put in a store picked yet (1, 2); IsReturn lists them.
 CREATE PROCEDURE YS_rpt8Package(IN SessionID VARCHAR(50), IN ObjectID VARCHAR(50), IN StoreID VARCHAR(50), IN SONo VARCHAR(50), IN PONo VARCHAR(50),
     IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
@@ -183,7 +192,8 @@ BEGIN
            IFNULL((SELECT SUM(i.QtyPair * i.KgGross) FROM YS_tblPackageItem i WHERE i.PackID = p.PackID), 0) + p.KgBag AS KgGross,
            p.DimL, p.DimW, p.DimH, p.CreatedDate, p.CreatorID
       FROM YS_tblPackage p LEFT JOIN YS_tblObject o ON o.ObjectID = p.ObjectID
-     WHERE NOT EXISTS (SELECT 1 FROM YS_tblScan s WHERE s.PackID = p.PackID) AND YS_fnIn(SessionID, 'YSO', ObjectID, p.ObjectID)
+     WHERE NOT EXISTS (SELECT 1 FROM YS_tblScan s WHERE s.PackID = p.PackID AND YS_fnIn(SessionID, 'YSS', StoreID, s.StoreID2))
+       AND YS_fnIn(SessionID, 'YSO', ObjectID, p.ObjectID)
        AND (IFNULL(SONo, '') = '' OR p.SONo LIKE SONo) AND (IFNULL(PONo, '') = '' OR p.PONo LIKE PONo);
     CALL YS_spOut(OutputName, 'tmp8Package1');
     CALL YS_spOut(OutputName, 'tmp8Package2');
@@ -207,7 +217,8 @@ BEGIN
                     ORDER BY s.ScanDate DESC, s.RowID DESC LIMIT 1), '') AS StoreID
       FROM YS_tblPackage p LEFT JOIN YS_tblObject o ON o.ObjectID = p.ObjectID
      WHERE p.CreatedDate < vEnd AND YS_fnIn(SessionID, 'YSO', ObjectID, p.ObjectID)
-       AND (IFNULL(SONo, '') = '' OR p.SONo LIKE SONo) AND (IFNULL(PONo, '') = '' OR p.PONo LIKE PONo);
+       AND (IFNULL(SONo, '') = '' OR p.SONo LIKE SONo) AND (IFNULL(PONo, '') = '' OR p.PONo LIKE PONo)
+       AND (IFNULL(Remark, '') = '' OR EXISTS (SELECT 1 FROM YS_tblScan s WHERE s.PackID = p.PackID AND s.Remark LIKE CONCAT('%', Remark, '%')));
     DELETE o FROM YS_tmpOut o WHERE NOT YS_fnIn(SessionID, 'YSS', StoreID, o.StoreID);
     CALL YS_spOut(OutputName, 'tmpZDelivery2');
     CALL YS_spOut(OutputName, 'tmpZDelivery3');
@@ -235,7 +246,11 @@ BEGIN
            SUM(IF(m.ScanDate >= Date1 AND m.Qty > 0, m.Qty, 0)) AS QtyIn, SUM(IF(m.ScanDate >= Date1 AND m.Qty < 0, -m.Qty, 0)) AS QtyOut,
            SUM(m.Qty) AS QtyClose
       FROM YS_tmpMove m LEFT JOIN YS_tblStore w ON w.StoreID = m.StoreID LEFT JOIN YS_tblItem i ON i.ItemID = m.ItemID
+      JOIN YS_tblScan s ON s.RowID = m.RowID LEFT JOIN YS_tblPackage p ON p.PackID = m.PackID AND m.PackID <> ''
      WHERE m.ScanDate < DATE_ADD(Date2, INTERVAL 1 DAY) AND YS_fnIn(SessionID, 'YSS', StoreID, m.StoreID)
+       AND IF(p.PackID IS NULL, YS_fnPOPick(SessionID, ObjectID, SONo, s.PONo),
+              YS_fnIn(SessionID, 'YSO', ObjectID, p.ObjectID) AND (IFNULL(SONo, '') = '' OR p.SONo LIKE SONo))
+       AND (IFNULL(PONo, '') = '' OR IFNULL(p.PONo, s.PONo) LIKE PONo) AND (IFNULL(Remark, '') = '' OR s.Remark LIKE CONCAT('%', Remark, '%'))
      GROUP BY m.StoreID, w.StoreName1, m.ItemID, i.ItemName1, m.ColorID, m.SizeID;
     DROP TEMPORARY TABLE YS_tmpMove;
     CALL YS_spOut(OutputName, 'tmpZProduct2');
@@ -259,7 +274,9 @@ BEGIN
     SELECT p.ObjectID, IFNULL(o.ObjectName1, '') AS ObjectName1, p.SONo, p.PONo, p.PackNo, p.PackID, p.DimL, p.DimW, p.DimH, p.KgBag, p.CreatedDate
       FROM YS_tblPackage p LEFT JOIN YS_tblObject o ON o.ObjectID = p.ObjectID
      WHERE p.CreatedDate >= Date1 AND p.CreatedDate < DATE_ADD(Date2, INTERVAL 1 DAY) AND YS_fnIn(SessionID, 'YSO', ObjectID, p.ObjectID)
-       AND (IFNULL(SONo, '') = '' OR p.SONo LIKE SONo) AND (IFNULL(PONo, '') = '' OR p.PONo LIKE PONo);
+       AND (IFNULL(SONo, '') = '' OR p.SONo LIKE SONo) AND (IFNULL(PONo, '') = '' OR p.PONo LIKE PONo)
+       AND YS_fnIn(SessionID, 'YSS', StoreID, YS_fnPackStore(p.PackID))
+       AND (IFNULL(Remark, '') = '' OR EXISTS (SELECT 1 FROM YS_tblScan s WHERE s.PackID = p.PackID AND s.Remark LIKE CONCAT('%', Remark, '%')));
     CALL YS_spOut(OutputName, 'tmpZMaterial2');
     CALL YS_spOut(OutputName, 'tmpZMaterial3');
     DROP TEMPORARY TABLE IF EXISTS YS_tmpSum;
