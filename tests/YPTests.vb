@@ -443,6 +443,35 @@ Public Class YPTests
         Assert.Contains("YPE1 37", Enumerable.Range(0, grid.RowCount).Select(Function(i) CStr(grid.GetRowCellValue(i, "EmpID")) & " " & CDec(grid.GetRowCellValue(i, "SalaQty")).ToString("0")))
     End Sub
 
+    ' YPEO: the finishing line's other work sheet keeps the level-0 norms typed on a line and shows them on reopening.
+    <Fact>
+    Public Sub ItemSheet1_TheFinishingLinesNormsAreSavedAndReadBack()
+        Plant()
+        Exec("DELETE d, s FROM YP_tblItemSheet s LEFT JOIN YP_tblItemSheetDetail d ON d.MRowID = s.MRowID WHERE s.Memo1 = 'YPT norms'")
+        Exec("INSERT IGNORE INTO HR_tblEmpJob (RowID, EmpRowID, DepartID, Date1) VALUES ('YPTJ1', 'YPER1', 'YPD1', '2020-01-01')")
+        JS_dtEmp2 = Nothing
+        Dim screen = Session.Open("YPEO")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "slkDepartID", "YPD1")
+        Session.Enter(screen, "optShift", "1N1")
+        Dim lines = Session.Find(Of GridView)(screen, "dgbDetail")
+        Click(lines)
+        lines.SetRowCellValue(0, "Emp01ID", "YPE1")
+        lines.SetRowCellValue(0, "SalaUMID", "YKG")
+        lines.SetRowCellValue(0, "SalaQty", 5D)
+        lines.SetRowCellValue(0, "T01", 2.5D)
+        lines.SetRowCellValue(0, "L04", 4D)
+        Session.Enter(screen, "txtMemo1", "YPT norms")
+        Session.Press(screen, "btnSave")
+        screen.Close()
+        screen = Session.Open("YPEO")
+        Dim list = Session.Find(Of GridView)(screen, "dgvList")
+        list.FocusedRowHandle = Enumerable.Range(0, list.RowCount).Single(Function(i) CStr(list.GetRowCellValue(i, "Memo1")) = "YPT norms")
+        Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabList").SelectedTabPageIndex = 1
+        lines = Session.Find(Of GridView)(screen, "dgbDetail")
+        Assert.Equal({2.5D, 4D}, {CDec(lines.GetRowCellValue(0, "T01")), CDec(lines.GetRowCellValue(0, "L04"))})
+    End Sub
+
     ' YPCP: the wage price sheet's department picker puts the picked department on the sheet's workers page; saved, the sheet
     ' keeps it.
     <Fact>

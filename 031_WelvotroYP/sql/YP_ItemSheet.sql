@@ -1,6 +1,7 @@
 -- The other work of the production lines (YP_clsItemSheet, YP_frmItemSheet1/2/3; menu YP?O, YP?L, YP?G): a sheet per
 -- department, date and shift, under the menu code that made it; its lines the work done (model, line, machine, series, item,
--- step, quantity and hours) with up to twenty workers on a line (EmpRow01ID..EmpRow20ID), and the sheet's own workers (YP?G).
+-- step, quantity and hours, and on the finishing line's sheet YPEO its level-0 norms T01..L04) with up to twenty workers on a line
+-- (EmpRow01ID..EmpRow20ID), and the sheet's own workers (YP?G).
 -- The lines and workers come through the tmp tables under the save's SessionID, then replace the sheet's.
 
 CREATE TABLE YP_tblItemSheet (
@@ -32,6 +33,8 @@ CREATE TABLE YP_tblItemSheetDetail (
     SalaRate   DECIMAL(18,4) NOT NULL DEFAULT 0,
     PrevProdID VARCHAR(25)   NOT NULL DEFAULT '',
     Remark     VARCHAR(250)  NOT NULL DEFAULT '',
+    T01 DECIMAL(18,4) NOT NULL DEFAULT 0, T02 DECIMAL(18,4) NOT NULL DEFAULT 0, T21 DECIMAL(18,4) NOT NULL DEFAULT 0,
+    T24 DECIMAL(18,4) NOT NULL DEFAULT 0, L01 DECIMAL(18,4) NOT NULL DEFAULT 0, L04 DECIMAL(18,4) NOT NULL DEFAULT 0,
 EmpRow01ID VARCHAR(20) NOT NULL DEFAULT '', EmpRow02ID VARCHAR(20) NOT NULL DEFAULT '',
     EmpRow03ID VARCHAR(20) NOT NULL DEFAULT '', EmpRow04ID VARCHAR(20) NOT NULL DEFAULT '',
     EmpRow05ID VARCHAR(20) NOT NULL DEFAULT '', EmpRow06ID VARCHAR(20) NOT NULL DEFAULT '',
@@ -80,7 +83,7 @@ BEGIN
     SELECT d.RowID, d.MRowID, d.ModelID, IFNULL(m.ModelName1, '') AS ModelName1, d.ProdLineID, IFNULL(p.ProdLineName1, '') AS ProdLineName1,
            d.MachineID, IFNULL(c.MachineName1, '') AS MachineName1, d.SOID, d.SeriesID, '' AS SeriesName1, d.ItemID,
            IFNULL(i.ItemName1, '') AS ItemName1, d.StepID, IFNULL(s.StepName1, '') AS StepName1, d.SalaUMID, d.SalaHour, d.SalaQty,
-           d.SalaRate, d.PrevProdID, d.Remark,
+           d.SalaRate, d.PrevProdID, d.Remark, d.T01, d.T02, d.T21, d.T24, d.L01, d.L04,
 d.EmpRow01ID, YP_fnEmpID(d.EmpRow01ID) AS Emp01ID,
            IFNULL((SELECT e.EmpName FROM HR_tblEmpList e WHERE e.EmpRowID = d.EmpRow01ID), '') AS EmpName, d.EmpRow02ID, YP_fnEmpID(d.EmpRow02ID) AS Emp02ID, d.EmpRow03ID,
            YP_fnEmpID(d.EmpRow03ID) AS Emp03ID, d.EmpRow04ID, YP_fnEmpID(d.EmpRow04ID) AS Emp04ID, d.EmpRow05ID,
@@ -93,14 +96,14 @@ d.EmpRow01ID, YP_fnEmpID(d.EmpRow01ID) AS Emp01ID,
            YP_fnEmpID(d.EmpRow17ID) AS Emp17ID, d.EmpRow18ID, YP_fnEmpID(d.EmpRow18ID) AS Emp18ID, d.EmpRow19ID,
            YP_fnEmpID(d.EmpRow19ID) AS Emp19ID, d.EmpRow20ID, YP_fnEmpID(d.EmpRow20ID) AS Emp20ID
       FROM (SELECT t.RowID, t.MRowID, t.ModelID, t.ProdLineID, t.MachineID, t.SOID, t.SeriesID, t.ItemID, t.StepID, t.SalaUMID, t.SalaHour,
-                   t.SalaQty, t.SalaRate, t.PrevProdID, t.Remark,
+                   t.SalaQty, t.SalaRate, t.PrevProdID, t.Remark, t.T01, t.T02, t.T21, t.T24, t.L01, t.L04,
 t.EmpRow01ID, t.EmpRow02ID, t.EmpRow03ID, t.EmpRow04ID, t.EmpRow05ID, t.EmpRow06ID, t.EmpRow07ID, t.EmpRow08ID,
                    t.EmpRow09ID, t.EmpRow10ID, t.EmpRow11ID, t.EmpRow12ID, t.EmpRow13ID, t.EmpRow14ID, t.EmpRow15ID,
                    t.EmpRow16ID, t.EmpRow17ID, t.EmpRow18ID, t.EmpRow19ID, t.EmpRow20ID
               FROM YP_tblItemSheetDetail t WHERE IFNULL(IsTemp, 0) = 0 AND t.MRowID = MRowID
             UNION ALL
             SELECT t.RowID, t.MRowID, t.ModelID, t.ProdLineID, t.MachineID, t.SOID, t.SeriesID, t.ItemID, t.StepID, t.SalaUMID, t.SalaHour,
-                   t.SalaQty, t.SalaRate, t.PrevProdID, t.Remark,
+                   t.SalaQty, t.SalaRate, t.PrevProdID, t.Remark, t.T01, t.T02, t.T21, t.T24, t.L01, t.L04,
 t.EmpRow01ID, t.EmpRow02ID, t.EmpRow03ID, t.EmpRow04ID, t.EmpRow05ID, t.EmpRow06ID, t.EmpRow07ID, t.EmpRow08ID,
                    t.EmpRow09ID, t.EmpRow10ID, t.EmpRow11ID, t.EmpRow12ID, t.EmpRow13ID, t.EmpRow14ID, t.EmpRow15ID,
                    t.EmpRow16ID, t.EmpRow17ID, t.EmpRow18ID, t.EmpRow19ID, t.EmpRow20ID
@@ -130,16 +133,18 @@ IN EmpRow01ID VARCHAR(20), IN EmpRow02ID VARCHAR(20), IN EmpRow03ID VARCHAR(20),
     IN EmpRow05ID VARCHAR(20), IN EmpRow06ID VARCHAR(20), IN EmpRow07ID VARCHAR(20), IN EmpRow08ID VARCHAR(20),
     IN EmpRow09ID VARCHAR(20), IN EmpRow10ID VARCHAR(20), IN EmpRow11ID VARCHAR(20), IN EmpRow12ID VARCHAR(20),
     IN EmpRow13ID VARCHAR(20), IN EmpRow14ID VARCHAR(20), IN EmpRow15ID VARCHAR(20), IN EmpRow16ID VARCHAR(20),
-    IN EmpRow17ID VARCHAR(20), IN EmpRow18ID VARCHAR(20), IN EmpRow19ID VARCHAR(20), IN EmpRow20ID VARCHAR(20))
+    IN EmpRow17ID VARCHAR(20), IN EmpRow18ID VARCHAR(20), IN EmpRow19ID VARCHAR(20), IN EmpRow20ID VARCHAR(20), IN T01 DECIMAL(18,4),
+    IN T02 DECIMAL(18,4), IN T21 DECIMAL(18,4), IN T24 DECIMAL(18,4), IN L01 DECIMAL(18,4), IN L04 DECIMAL(18,4))
 BEGIN
     INSERT INTO YP_tmpItemSheetDetail (SessionID, RowID, ModelID, ProdLineID, MachineID, SOID, SeriesID, ItemID, StepID, SalaUMID, SalaHour,
-           SalaQty, SalaRate, PrevProdID, Remark,
+           SalaQty, SalaRate, PrevProdID, Remark, T01, T02, T21, T24, L01, L04,
 EmpRow01ID, EmpRow02ID, EmpRow03ID, EmpRow04ID, EmpRow05ID, EmpRow06ID, EmpRow07ID, EmpRow08ID, EmpRow09ID, EmpRow10ID,
            EmpRow11ID, EmpRow12ID, EmpRow13ID, EmpRow14ID, EmpRow15ID, EmpRow16ID, EmpRow17ID, EmpRow18ID, EmpRow19ID,
            EmpRow20ID)
     VALUES (SessionID, IF(IFNULL(RowID, '') = '', REPLACE(UUID(), '-', ''), RowID), IFNULL(ModelID, ''), IFNULL(ProdLineID, ''),
             IFNULL(MachineID, ''), IFNULL(SOID, ''), IFNULL(SeriesID, ''), IFNULL(ItemID, ''), IFNULL(StepID, ''), IFNULL(SalaUMID, ''),
-            IFNULL(SalaHour, 0), IFNULL(SalaQty, 0), IFNULL(SalaRate, 0), IFNULL(PrevProdID, ''), IFNULL(Remark, ''),
+            IFNULL(SalaHour, 0), IFNULL(SalaQty, 0), IFNULL(SalaRate, 0), IFNULL(PrevProdID, ''), IFNULL(Remark, ''), IFNULL(T01, 0),
+            IFNULL(T02, 0), IFNULL(T21, 0), IFNULL(T24, 0), IFNULL(L01, 0), IFNULL(L04, 0),
 IFNULL(EmpRow01ID, ''), IFNULL(EmpRow02ID, ''), IFNULL(EmpRow03ID, ''), IFNULL(EmpRow04ID, ''), IFNULL(EmpRow05ID, ''),
             IFNULL(EmpRow06ID, ''), IFNULL(EmpRow07ID, ''), IFNULL(EmpRow08ID, ''), IFNULL(EmpRow09ID, ''),
             IFNULL(EmpRow10ID, ''), IFNULL(EmpRow11ID, ''), IFNULL(EmpRow12ID, ''), IFNULL(EmpRow13ID, ''),
@@ -172,12 +177,13 @@ BEGIN
     END IF;
     DELETE d FROM YP_tblItemSheetDetail d WHERE d.MRowID = id;
     INSERT INTO YP_tblItemSheetDetail (RowID, MRowID, ModelID, ProdLineID, MachineID, SOID, SeriesID, ItemID, StepID, SalaUMID, SalaHour,
-           SalaQty, SalaRate, PrevProdID, Remark,
+           SalaQty, SalaRate, PrevProdID, Remark, T01, T02, T21, T24, L01, L04,
 EmpRow01ID, EmpRow02ID, EmpRow03ID, EmpRow04ID, EmpRow05ID, EmpRow06ID, EmpRow07ID, EmpRow08ID, EmpRow09ID, EmpRow10ID,
            EmpRow11ID, EmpRow12ID, EmpRow13ID, EmpRow14ID, EmpRow15ID, EmpRow16ID, EmpRow17ID, EmpRow18ID, EmpRow19ID,
            EmpRow20ID)
     SELECT IF(EXISTS (SELECT 1 FROM YP_tblItemSheetDetail o WHERE o.RowID = t.RowID), REPLACE(UUID(), '-', ''), t.RowID), id, t.ModelID,
            t.ProdLineID, t.MachineID, t.SOID, t.SeriesID, t.ItemID, t.StepID, t.SalaUMID, t.SalaHour, t.SalaQty, t.SalaRate, t.PrevProdID, t.Remark,
+           t.T01, t.T02, t.T21, t.T24, t.L01, t.L04,
 t.EmpRow01ID, t.EmpRow02ID, t.EmpRow03ID, t.EmpRow04ID, t.EmpRow05ID, t.EmpRow06ID, t.EmpRow07ID, t.EmpRow08ID,
            t.EmpRow09ID, t.EmpRow10ID, t.EmpRow11ID, t.EmpRow12ID, t.EmpRow13ID, t.EmpRow14ID, t.EmpRow15ID,
            t.EmpRow16ID, t.EmpRow17ID, t.EmpRow18ID, t.EmpRow19ID, t.EmpRow20ID

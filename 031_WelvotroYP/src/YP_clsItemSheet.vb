@@ -260,6 +260,10 @@ Public Class YP_clsItemSheet
             .SqlParaAdd("@SalaRate", SqlDbType.Decimal, 18, "SalaRate")
             .SqlParaAdd("@PrevProdID", SqlDbType.VarChar, 25, "PrevProdID")
             .SqlParaAdd("@Remark", SqlDbType.NVarChar, 250, "Remark")
+            ' The finishing line's level-0 norms (YPEO's T01..L04).
+            For Each c In {"T01", "T02", "T21", "T24", "L01", "L04"}
+                .SqlParaAdd("@" & c, SqlDbType.Decimal, 18, c)
+            Next
             .SqlParaAdd("@EmpRow01ID", SqlDbType.VarChar, 20, "EmpRow01ID")
             .SqlParaAdd("@EmpRow02ID", SqlDbType.VarChar, 20, "EmpRow02ID")
             .SqlParaAdd("@EmpRow03ID", SqlDbType.VarChar, 20, "EmpRow03ID")

@@ -26,7 +26,7 @@ BEGIN
                  WHEN 'QtyUM2MF' THEN N'SL SX (2)' WHEN 'QtyUM1IV' THEN N'SL nhập kho (1)' WHEN 'QtyUM2IV' THEN N'SL nhập kho (2)' WHEN 'AdjQty1' THEN N'Điều chỉnh (1)'
                  WHEN 'AdjQty2' THEN N'Điều chỉnh (2)' WHEN 'SalaQty1' THEN N'SL tính lương (1)' WHEN 'SalaQty2' THEN N'SL tính lương (2)' WHEN 'SpeedMac' THEN N'Tốc độ máy'
                  WHEN 'SpeedRoll' THEN N'Tốc độ cuộn' WHEN 'HourRun' THEN N'Giờ chạy' WHEN 'HourStop' THEN N'Giờ dừng' WHEN 'YarnThrd' THEN N'Số sợi'
-                 WHEN 'AdjNote' THEN N'Lý do điều chỉnh' WHEN 'Remark' THEN N'Ghi chú' WHEN 'ProdLineID' THEN N'Dây chuyền' WHEN 'ProdLineName1' THEN N'Tên dây chuyền'
+                 WHEN 'AdjNote' THEN N'Lý do điều chỉnh' WHEN 'Remark' THEN N'Ghi chú' WHEN 'Remark1' THEN N'Ghi chú' WHEN 'ProdLineID' THEN N'Dây chuyền' WHEN 'ProdLineName1' THEN N'Tên dây chuyền'
                  WHEN 'EmpID' THEN N'Mã NV' WHEN 'EmpName' THEN N'Họ tên' WHEN 'KindID' THEN N'Loại công' WHEN 'SalaHour' THEN N'Giờ công'
                  WHEN 'ModelID' THEN N'Kiểu máy' WHEN 'ModelName1' THEN N'Tên kiểu máy' WHEN 'SeriesID' THEN N'Series' WHEN 'SeriesName1' THEN N'Tên series'
                  WHEN 'PriceStd' THEN N'Đơn giá chuẩn' WHEN 'MacEmp' THEN N'Số người/máy' WHEN 'ShiftAvg' THEN N'BQ/ca' WHEN 'DepartID' THEN N'Bộ phận' WHEN 'DepartName' THEN N'Tên bộ phận' WHEN 'ApplyDate' THEN N'Ngày áp dụng'
@@ -69,17 +69,17 @@ CALL YP_spRowsGrid('YPSW', N'Báo cáo sản xuất: Cắt', 0, 'MachineID,Machi
 CALL YP_spRowsGrid('YPEW', N'Báo cáo sản xuất: Hoàn tất', 0, 'MachineID,MachineName1,ItemID,ItemName1,UMID1,UMID2,QtyUM1IV:1,QtyUM2IV:1,AdjQty1:1,AdjQty2:1,SalaQty1:0:2,SalaQty2:0:2,Emp1ID:10,Emp1Name,Kind1ID:6,Step1ID:10,Emp2ID:10,Emp2Name,Kind2ID:6,Step2ID:10,Emp3ID:10,Emp3Name,Kind3ID:6,Step3ID:10,Emp4ID:10,Emp4Name,Kind4ID:6,Step4ID:10,Remark:4,RowID,MRowID');
 CALL YP_spRowsGrid('YPPW', N'Báo cáo sản xuất: Đóng gói', 0, 'MachineID,MachineName1,ItemID,ItemName1,UMID1,UMID2,QtyUM1IV:1,QtyUM2IV:1,AdjQty1:1,AdjQty2:1,SalaQty1:0:2,SalaQty2:0:2,Emp1ID:10,Emp1Name,Kind1ID:6,Step1ID:10,Emp2ID:10,Emp2Name,Kind2ID:6,Step2ID:10,Emp3ID:10,Emp3Name,Kind3ID:6,Step3ID:10,Emp4ID:10,Emp4Name,Kind4ID:6,Step4ID:10,Remark:4,RowID,MRowID');
 -- The wage price sheets.
-CALL YP_spRowsGrid('YPP', N'Bảng giá lương', 1, 'DepartID,DepartName,ApplyDate:0:3,Memo1,CreatorID,MRowID');
+CALL YP_spRowsGrid('YPP', N'Bảng giá lương', 1, 'ApplyDate:0:3,Memo1,CreatorID,MRowID');
 CALL YP_spRowsGrid('YPPI', N'Chi tiết bảng giá lương', 0, 'ModelID:10,ModelName1,ProdLineID:10,ProdLineName1,MachineID:10,MachineName1,KindID:6,SeriesID:10,SeriesName1,ItemID:10,ItemName1,StepID:10,StepName1,UMID:6,MacEmp:1,ShiftAvg:1,PriceStd:1,PriceRate:1,PriceOver:1,PriceDff:1,Price11:1,Price12:1,Price21:1,Price22:1,RowID');
 CALL YP_spRowsGrid('YPPE', N'Giá lương theo nhân viên', 0, 'DepartID,EmpID:10,EmpName,EmpRowID,RowID');
 -- The other work sheets (one worker a line, twenty workers a line, one sheet of workers).
 CALL YP_spRowsGrid('YPO', N'Công sản phẩm khác', 1, 'WorkDate:0:3,DepartID,DepartName,Memo1,CreatorID,MRowID');
 CALL YP_spRowsGrid('YPOD', N'Chi tiết công sản phẩm khác', 0, 'ModelID:10,ModelName1,ProdLineID:10,ProdLineName1,MachineID:10,MachineName1,SeriesID:10,SeriesName1,ItemID:10,ItemName1,PrevProdID,StepID:10,StepName1,SalaUMID:6,SalaQty:1,Emp01ID:10,EmpName,T01:1,T02:1,T21:1,T24:1,L01:1,L04:1,RowID');
-CALL YP_spRowsGrid('YPLD', N'Chi tiết công sản phẩm khác (chung dòng)', 0, 'ModelID:10,ModelName1,ProdLineID:10,ProdLineName1,MachineID:10,MachineName1,SeriesID:10,SeriesName1,ItemID:10,ItemName1,PrevProdID,StepID:10,StepName1,SalaUMID:6,SalaQty:1,Emp01ID:10,Emp02ID:10,Emp03ID:10,Emp04ID:10,Emp05ID:10,Emp06ID:10,Emp07ID:10,Emp08ID:10,Emp09ID:10,Emp10ID:10,Emp11ID:10,Emp12ID:10,Emp13ID:10,Emp14ID:10,Emp15ID:10,Emp16ID:10,Emp17ID:10,Emp18ID:10,Emp19ID:10,Emp20ID:10,T01:1,T02:1,T21:1,T24:1,L01:1,L04:1,RowID');
+CALL YP_spRowsGrid('YPLD', N'Chi tiết công sản phẩm khác (chung dòng)', 0, 'ModelID:10,ModelName1,ProdLineID:10,ProdLineName1,MachineID:10,MachineName1,SeriesID:10,SeriesName1,ItemID:10,ItemName1,PrevProdID,StepID:10,StepName1,SalaUMID:6,SalaQty:1,Emp01ID:10,Emp02ID:10,Emp03ID:10,Emp04ID:10,Emp05ID:10,Emp06ID:10,Emp07ID:10,Emp08ID:10,Emp09ID:10,Emp10ID:10,Emp11ID:10,Emp12ID:10,Emp13ID:10,Emp14ID:10,Emp15ID:10,Emp16ID:10,Emp17ID:10,Emp18ID:10,Emp19ID:10,Emp20ID:10,RowID');
 CALL YP_spRowsGrid('YPGD', N'Chi tiết công sản phẩm khác (chung phiếu)', 0, 'ModelID:10,ModelName1,ProdLineID:10,ProdLineName1,MachineID:10,MachineName1,SeriesID:10,SeriesName1,ItemID:10,ItemName1,StepID:10,StepName1,SalaUMID:6,SalaQty:1,RowID');
-CALL YP_spRowsGrid('YPGE', N'Công nhân công sản phẩm khác', 0, 'EmpID:10,EmpName,KindID:6,SalaHour:1,EmpRowID,RowID');
+CALL YP_spRowsGrid('YPGE', N'Công nhân công sản phẩm khác', 0, 'EmpID:10,EmpName,SalaHour:1,EmpRowID,RowID');
 -- The delivery orders, the shift schedule and the wage calculation's view.
-CALL YP_spRowsGrid('YPVR', N'Lệnh xuất hàng', 0, 'DevDate:3,DevTruckID:10,ItemID,ItemName1,QtyUM1:0:2,QtyUM2:0:2,Remark:4,RowID');
+CALL YP_spRowsGrid('YPVR', N'Lệnh xuất hàng', 0, 'DevDate:3,DevTruckID:10,ItemID,ItemName1,QtyUM1:0:2,QtyUM2:0:2,Remark1:4,RowID');
 CALL YP_spRowsGrid('YPI', N'Lịch sản xuất theo ca', 0, 'MachineID,MachineName1,ItemID,ItemName1,UMID1,QtyUM1:0:2,QtyUM2:0:2,Noted1:4,Noted2:4,RowID');
 CALL YP_spRowsGrid('YPB', N'Tồn lệnh sản xuất', 1, 'ItemID,ItemName1,QtyUM1:0:2,QtyUM2:0:2');
 CALL YP_spRowsGrid('YPA', N'Thêm lịch sản xuất', 0, 'MachineID,MachineName1,ItemID,ItemName1,QtyUM1:1,QtyUM2:1,RowID');
