@@ -1172,6 +1172,99 @@ Public Class IMTests
         Next
     End Sub
 
+    ' Runs work on the dialog of type T once open() shows it; a dialog still open afterwards is cancelled.
+    Private Shared Sub OnDialog(Of T As Form)(work As Action(Of T), open As Action)
+        Dim failed As Exception = Nothing
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   Dim f = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible)
+                                   If f Is Nothing Then Return
+                                   timer.Stop()
+                                   Try
+                                       work(f)
+                                   Catch ex As Exception
+                                       failed = ex
+                                   End Try
+                                   If f.Visible AndAlso f.Modal AndAlso f.DialogResult = DialogResult.None Then f.DialogResult = DialogResult.Cancel
+                               End Sub
+        timer.Start()
+        open()
+        timer.Dispose()
+        If failed IsNot Nothing Then Throw failed
+    End Sub
+
+    ' Opens the list of picker on screen, finds, ticks codes and saves, as the user picks several codes: the box then reads <Listed>.
+    Private Shared Sub Choose(screen As Form, picker As String, ParamArray codes As String())
+        Dim box = Session.Find(Of DevExpress.XtraEditors.ButtonEdit)(Session.Find(Of Control)(screen, picker), "txtID")
+        OnDialog(Of AP.AP_frmPrintList)(Sub(f)
+                                            Session.Find(Of JS_FindBar)(f, "JS_FindBar1").Find()
+                                            Dim list = Session.Find(Of JS_GridView)(f, "dgvList")
+                                            For i = 0 To list.RowCount - 1
+                                                If codes.Contains(CStr(list.GetRowCellValue(i, "PrintID"))) Then list.CheckSelection.SelectRow(i, True)
+                                            Next
+                                            Session.Press(f, "btnSave")
+                                        End Sub, Sub() box.PerformClick(box.Properties.Buttons(0)))
+        Assert.Equal("<Listed>", box.Text)
+    End Sub
+
+    ' IM11 with two of three stores picked in its store box shows the item's stock in those two and not in the third.
+    <Fact>
+    Public Sub Trial_WithTwoOfThreeStoresPicked_ShowsThoseTwo()
+        Clear()
+        Exec("INSERT IGNORE INTO CL_tblStoreList (StoreID, StoreName1) VALUES ('T9MK3', 'Kho ba')")
+        Exec("DELETE FROM IM_tblEntryItem WHERE StoreID = 'T9MK3'")
+        JS_dtStore = Nothing
+        Stock("II", S1, 1D, 100D, Today) : Stock("II", S2, 2D, 200D, Today) : Stock("II", "T9MK3", 3D, 300D, Today)
+        Dim screen = Session.Open("IM11")
+        Session.Find(Of AP.AP_ucPrintListed)(screen, "AP_ItemListed1").Text = Item
+        Session.Enter(screen, "chkIsStore", True)
+        Choose(screen, "AP_StoreListed1", S1, S2)
+        Session.Press(screen, "btnGrid")
+        Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
+        Assert.Equal({S1 & " 1", S2 & " 2"}, Enumerable.Range(0, grid.RowCount).Select(Function(i) grid.GetRowCellValue(i, "StoreID") & " " & CInt(grid.GetRowCellValue(i, "DQtyUM1"))))
+    End Sub
+
+    ' IM86 with two accounts picked in its account box shows what was issued for use to each of them.
+    <Fact>
+    Public Sub UsageOfMaterials_WithTwoAccountsPicked_ShowsBothAccountsLines()
+        Clear()
+        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, IsParent, IsProj) VALUES ('6212T9', 'Chi phí một', 0, 1), ('6272T9', 'Chi phí hai', 0, 1)")
+        JS_dtAcct = Nothing
+        Stock("II", S1, 10D, 1000D, Today)
+        For Each x In {New With {.Acct = "6212T9", .Qty = 2D}, New With {.Acct = "6272T9", .Qty = 3D}}
+            Exec("UPDATE IM_tblEntryItem SET OffAcctID = '" & x.Acct & "' WHERE MRowID = '" & CStr(Stock("IE", S1, x.Qty, 0D, Today).ListPosition()("MRowID")) & "'")
+        Next
+        Dim screen = Session.Open("IM86")
+        Session.Find(Of AP.AP_ucPrintListed)(screen, "AP_ItemListed1").Text = Item
+        Choose(screen, "AP_OffAcctListed", "6212T9", "6272T9")
+        Session.Press(screen, "btnGrid")
+        Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
+        Assert.Equal({"6212T9 2", "6272T9 3"}, Enumerable.Range(0, grid.RowCount).Select(Function(i) grid.GetRowCellValue(i, "OffAcctID") & " " & CInt(grid.GetRowCellValue(i, "QtyUM1"))))
+    End Sub
+
+    ' IMZ2 without its per-account box costs the item at one average across its two stock accounts, and its clean-up then finds no
+    ' value left on the item's stock of 0 (each account alone holds what the other lacks).
+    <Fact>
+    Public Sub AverageCost_WithoutThePerAccountBox_GivesOneAverageAcrossTwoAccounts()
+        Clear()
+        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('T9M156', 'Kho thử hai', 0), ('632T9M', 'Giá vốn thử', 7)")
+        ' The clean-up runs only when each item group has its cost account (the screen's second page).
+        Exec("INSERT IGNORE INTO IM_tblViewScale (ItemGrpID, CostAcctID) SELECT ItemGrpID, '632T9M' FROM CL_tblItemGrp")
+        Dim docs = {Stock("II", S1, 1D, 100D, Today), Stock("II", S1, 1D, 200D, Today), Stock("IE", S1, 1D, 0D, Today), Stock("IE", S1, 1D, 0D, Today)}
+        For Each d In {docs(1), docs(3)}
+            Exec("UPDATE IM_tblEntryItem SET IvmAcctID = 'T9M156' WHERE MRowID = '" & CStr(d.ListPosition()("MRowID")) & "'")
+        Next
+        If Not Application.OpenForms.OfType(Of Welvotro.frmMain).Any() Then Call New Welvotro.frmMain().Show()
+        Dim msg = ""
+        OnDialog(Of IM_frmViewAvg2)(Sub(f)
+                                        Session.Enter(f, "nudCount", 1)
+                                        Session.Press(Session.Find(Of Control)(f, "JS_PrintBar1"), "btnPrint")
+                                        msg = Session.Find(Of JS_PrintBar)(f, "JS_PrintBar1").Msg
+                                    End Sub, Sub() AP.AP_Menu.MenuMdi(New JS_MenuAllow With {.MenuID = "IMZ2"}))
+        Assert.StartsWith("Tính giá thành công", msg)
+        Assert.Equal({"150", "150"}, Rows("SELECT CAST(i.CostAmt AS SIGNED) FROM IM_tblEntryItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID WHERE i.ItemID = '" & Item & "' AND e.TransID = 'IE'"))
+    End Sub
+
     ' IML's Print previews the sheet in focus: its store above its item's and its item group's limits.
     <Fact>
     Public Sub SafetyStock_PrintsTheSheetsItemAndGroupLimits()

@@ -1,25 +1,38 @@
 -- IM's stock reports over the stock lines (IM_tblEntryItem with their documents): the trial balance (IM11: A opening, B in,
 -- C out, D closing), the stock at a date (IM12) and the stock ledger and card (IM13, IM14). A filter left empty takes every code;
--- * stands for any text. Each also leaves its rows in z<OutputName>_IM_tmp<report>2 for the pivot. A data layer (iData) takes its
--- own documents and the common ones (1).
+-- * stands for any text; <Listed> takes the codes picked, kept under the report's session (IM_fnIn). Each also leaves its rows in
+-- z<OutputName>_IM_tmp<report>2 for the pivot. A data layer (iData) takes its own documents and the common ones (1).
 
 DELIMITER //
 
-CREATE FUNCTION IM_fnIn(pValue VARCHAR(250), pFilter VARCHAR(250)) RETURNS BOOLEAN DETERMINISTIC
+-- Whether a value passes a picker's filter: '' or '%' takes all, '<Listed>' the codes picked under SessionID for the picker's
+-- list (ListID), else the typed code or pattern (* stands for any text).
+CREATE FUNCTION IM_fnIn(pSessionID VARCHAR(50), pListID VARCHAR(20), pValue VARCHAR(250), pFilter VARCHAR(250)) RETURNS BOOLEAN
+    READS SQL DATA
 BEGIN
-    RETURN IFNULL(pFilter, '') IN ('', '%', '*') OR pValue LIKE REPLACE(pFilter, '*', '%');
+    RETURN WM_fnIn(pSessionID, pListID, pValue, REPLACE(pFilter, '*', '%'));
 END //
 
--- The stock lines dated up to Date2 that the filters take, with their documents, items and the keys the report groups by
--- (a flag off puts '' in its key), in IM_ttRpt.
-CREATE PROCEDURE IM_spRpt_Lines(IN Date2 DATE, IN BranchID VARCHAR(10), IN IsBranch BOOLEAN, IN iData TINYINT, IN IvmAcctID VARCHAR(250),
+-- Whether a branch passes a branch picker that its screen sends by the session alone (the codes kept under SessionID and ListID):
+-- with none picked or typed every branch is in; a typed code may hold * or %.
+CREATE FUNCTION IM_fnBranch(pSessionID VARCHAR(50), pListID VARCHAR(20), pBranchID VARCHAR(10)) RETURNS BOOLEAN READS SQL DATA
+BEGIN
+    RETURN NOT EXISTS (SELECT 1 FROM CZ_tblPrintListed p WHERE p.SessionID = pSessionID AND p.ListID = pListID AND p.PrintID NOT IN ('', '%', '*'))
+        OR EXISTS (SELECT 1 FROM CZ_tblPrintListed p WHERE p.SessionID = pSessionID AND p.ListID = pListID
+                      AND pBranchID LIKE REPLACE(p.PrintID, '*', '%'));
+END //
+
+-- The stock lines dated up to Date2 that the filters take (each picker's codes kept under SessionID; BranchID NULL: the branch
+-- picker sent by the session alone), with their documents, items and the keys the report groups by (a flag off puts '' in its
+-- key), in IM_ttRpt.
+CREATE PROCEDURE IM_spRpt_Lines(IN SessionID VARCHAR(50), IN Date2 DATE, IN BranchID VARCHAR(10), IN iData TINYINT, IN IvmAcctID VARCHAR(250),
     IN StoreID VARCHAR(250), IN LocalID VARCHAR(250), IN ItemGrpID VARCHAR(250), IN ItemID VARCHAR(250), IN AbcID VARCHAR(250),
     IN ColorID VARCHAR(250), IN SizeID VARCHAR(250), IN IsAcct BOOLEAN, IN IsStore BOOLEAN, IN IsLocal BOOLEAN, IN IsAbc BOOLEAN,
     IN IsColor BOOLEAN, IN IsSize BOOLEAN, IN IsLot BOOLEAN)
 BEGIN
     DROP TEMPORARY TABLE IF EXISTS IM_ttRpt;
     CREATE TEMPORARY TABLE IM_ttRpt AS
-    SELECT e.MRowID, e.DocumentID, e.DocumentDate, e.TransID, e.Memo1, e.ObjectID, e.BranchID, e.CreatedDate, i.RowID, i.IsInput,
+    SELECT e.MRowID, e.DocumentID, e.DocumentDate, e.TransID, e.Memo1, e.ObjectID, e.BranchID, e.CreatedDate, e.CreatorID, i.RowID, i.IsInput,
            i.ItemID, IFNULL(c.ItemName1, '') AS ItemName1, IFNULL(c.ItemGrpID, '') AS ItemGrpID, IFNULL(c.UMID1, '') AS UMID1,
            IFNULL(c.UMID2, '') AS UMID2, IFNULL(c.UMID3, '') AS UMID3,
            IF(IFNULL(IsAcct, 0), i.IvmAcctID, '') AS IvmAcctID, IF(IFNULL(IsStore, 0), i.StoreID, '') AS StoreID,
@@ -28,10 +41,18 @@ BEGIN
            IF(IFNULL(IsLot, 0), i.LotID, '') AS LotID, i.QtyUM1, i.QtyUM2, i.QtyUM3, i.CostAmt, i.Remark1
       FROM IM_tblEntryItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID LEFT JOIN CL_tblItemList c ON c.ItemID = i.ItemID
      WHERE e.DocumentDate <= Date2 AND e.iData IN (1, IFNULL(iData, e.iData))
-       AND (NOT IFNULL(IsBranch, 0) OR IFNULL(BranchID, '') = '' OR e.BranchID = BranchID)
-       AND IM_fnIn(i.IvmAcctID, IvmAcctID) AND IM_fnIn(i.StoreID, StoreID) AND IM_fnIn(i.LocalID, LocalID)
-       AND IM_fnIn(IFNULL(c.ItemGrpID, ''), ItemGrpID) AND IM_fnIn(i.ItemID, ItemID) AND IM_fnIn(i.AbcID, AbcID)
-       AND IM_fnIn(i.ColorID, ColorID) AND IM_fnIn(i.SizeID, SizeID);
+       AND IF(BranchID IS NULL, IM_fnBranch(SessionID, 'ADB', e.BranchID), IM_fnIn(SessionID, 'ADB', e.BranchID, BranchID))
+       AND IM_fnIn(SessionID, 'CLA', i.IvmAcctID, IvmAcctID) AND IM_fnIn(SessionID, 'CLS', i.StoreID, StoreID)
+       AND IM_fnIn(SessionID, 'CLL', i.LocalID, LocalID) AND IM_fnIn(SessionID, 'CLIG', IFNULL(c.ItemGrpID, ''), ItemGrpID)
+       AND IM_fnIn(SessionID, 'CLI', i.ItemID, ItemID) AND IM_fnIn(SessionID, 'CLIA', i.AbcID, AbcID)
+       AND IM_fnIn(SessionID, 'CLIC', i.ColorID, ColorID) AND IM_fnIn(SessionID, 'CLIZ', i.SizeID, SizeID);
+END //
+
+-- Drops from IM_ttRpt the lines whose sales order (by its number) the SO picker (SOID, its codes kept under SessionID) leaves out.
+CREATE PROCEDURE IM_spRpt_SO(IN SessionID VARCHAR(50), IN SOID VARCHAR(250))
+BEGIN
+    DELETE r FROM IM_ttRpt r JOIN IM_tblEntryItem x ON x.RowID = r.RowID LEFT JOIN SM_tblOrder s ON s.MRowID = x.SOMRowID
+     WHERE NOT IM_fnIn(SessionID, 'SO', IFNULL(s.OrderID, ''), SOID);
 END //
 
 -- Leaves the rows of table IM_ttOut in z<OutputName>_<Name> for the pivot.
@@ -55,8 +76,9 @@ CREATE PROCEDURE IM_rpt11Trial(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2
     IN IsLocal BOOLEAN, IN IsAbc BOOLEAN, IN IsColor BOOLEAN, IN IsSize BOOLEAN, IN IsLot BOOLEAN, IN IsSS BOOLEAN, IN IsSO BOOLEAN,
     IN IsQty BOOLEAN, IN NoneMove TINYINT, IN IsTransOnly BOOLEAN, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    CALL IM_spRpt_Lines(Date2, BranchID, IsBranch, iData, IvmAcctID, StoreID, LocalID, ItemGrpID, ItemID, AbcID, ColorID, SizeID,
+    CALL IM_spRpt_Lines(SessionID, Date2, BranchID, iData, IvmAcctID, StoreID, LocalID, ItemGrpID, ItemID, AbcID, ColorID, SizeID,
          IsAcct, IsStore, IsLocal, IsAbc, IsColor, IsSize, IsLot);
+    CALL IM_spRpt_SO(SessionID, SOID);
     DROP TEMPORARY TABLE IF EXISTS IM_ttOut;
     CREATE TEMPORARY TABLE IM_ttOut AS
     SELECT t.*, IF(t.AQtyUM1 = 0, 0, t.ACostAmt / t.AQtyUM1) AS ACostUM1, IF(t.AQtyUM2 = 0, 0, t.ACostAmt / t.AQtyUM2) AS ACostUM2,
@@ -102,8 +124,9 @@ CREATE PROCEDURE IM_rpt12End(IN SessionID VARCHAR(50), IN Date2 DATE, IN BranchI
     IN IsStore BOOLEAN, IN IsLocal BOOLEAN, IN IsAbc BOOLEAN, IN IsColor BOOLEAN, IN IsSize BOOLEAN, IN IsLot BOOLEAN, IN IsSS BOOLEAN,
     IN IsSO BOOLEAN, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    CALL IM_spRpt_Lines(Date2, BranchID, IsBranch, iData, IvmAcctID, StoreID, LocalID, ItemGrpID, ItemID, AbcID, ColorID, SizeID,
+    CALL IM_spRpt_Lines(SessionID, Date2, BranchID, iData, IvmAcctID, StoreID, LocalID, ItemGrpID, ItemID, AbcID, ColorID, SizeID,
          IsAcct, IsStore, IsLocal, IsAbc, IsColor, IsSize, IsLot);
+    CALL IM_spRpt_SO(SessionID, SOID);
     DROP TEMPORARY TABLE IF EXISTS IM_ttOut;
     CREATE TEMPORARY TABLE IM_ttOut AS
     SELECT t.*, IF(t.DQtyUM1 = 0, 0, t.DCostAmt / t.DQtyUM1) AS DCostUM1, IF(t.DQtyUM2 = 0, 0, t.DCostAmt / t.DQtyUM2) AS DCostUM2,
@@ -129,7 +152,7 @@ CREATE PROCEDURE IM_rpt13Ledger(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date
     IN IsAbc BOOLEAN, IN IsColor BOOLEAN, IN IsSize BOOLEAN, IN IsQty BOOLEAN, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN,
     IN OutputName VARCHAR(100))
 BEGIN
-    CALL IM_spRpt_Lines(Date2, BranchID, IsBranch, iData, IvmAcctID, StoreID, LocalID, ItemGrpID, ItemID, AbcID, ColorID, SizeID,
+    CALL IM_spRpt_Lines(SessionID, Date2, BranchID, iData, IvmAcctID, StoreID, LocalID, ItemGrpID, ItemID, AbcID, ColorID, SizeID,
          IsAcct, IsStore, IsLocal, IsAbc, IsColor, IsSize, 0);
     DROP TEMPORARY TABLE IF EXISTS IM_ttOut;
     CREATE TEMPORARY TABLE IM_ttOut AS
@@ -158,13 +181,15 @@ DELIMITER ;
 
 DELIMITER //
 
--- The lines in (IsIn) and/or out (IsOut; IsAway: of transfers only) from Date1 to Date2 that the filters take, one row a line: B in, C out (quantity and value),
--- left in z<OutputName>_<Name> too.
-CREATE PROCEDURE IM_spRpt_List(IN Date1 DATE, IN Date2 DATE, IN TransID VARCHAR(250), IN ObjectID VARCHAR(250), IN IEModeID VARCHAR(250),
-    IN IvmAcctID VARCHAR(250), IN StoreID VARCHAR(250), IN LocalID VARCHAR(250), IN ItemGrpID VARCHAR(250), IN ItemID VARCHAR(250),
-    IN iData TINYINT, IN IsIn BOOLEAN, IN IsOut BOOLEAN, IN IsAway BOOLEAN, IN OutputName VARCHAR(100), IN Name VARCHAR(50))
+-- The lines in (IsIn) and/or out (IsOut; IsAway: of transfers only) from Date1 to Date2 that the filters take (with their sales order,
+-- SOID, and creator, CreatorID), one row a line: B in, C out (quantity and value), left in z<OutputName>_<Name> too.
+CREATE PROCEDURE IM_spRpt_List(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN TransID VARCHAR(250), IN ObjectID VARCHAR(250),
+    IN IEModeID VARCHAR(250), IN IvmAcctID VARCHAR(250), IN StoreID VARCHAR(250), IN LocalID VARCHAR(250), IN ItemGrpID VARCHAR(250),
+    IN ItemID VARCHAR(250), IN SOID VARCHAR(250), IN CreatorID VARCHAR(250), IN iData TINYINT, IN IsIn BOOLEAN, IN IsOut BOOLEAN,
+    IN IsAway BOOLEAN, IN OutputName VARCHAR(100), IN Name VARCHAR(50))
 BEGIN
-    CALL IM_spRpt_Lines(Date2, '', 0, iData, IvmAcctID, StoreID, LocalID, ItemGrpID, ItemID, '', '', '', 1, 1, 1, 1, 1, 1, 1);
+    CALL IM_spRpt_Lines(SessionID, Date2, NULL, iData, IvmAcctID, StoreID, LocalID, ItemGrpID, ItemID, '', '', '', 1, 1, 1, 1, 1, 1, 1);
+    CALL IM_spRpt_SO(SessionID, SOID);
     DROP TEMPORARY TABLE IF EXISTS IM_ttOut;
     CREATE TEMPORARY TABLE IM_ttOut AS
     SELECT r.MRowID, r.DocumentID, r.DocumentDate, r.TransID, r.Memo1, r.ObjectID, IFNULL(o.ObjectName1, '') AS ObjectName1,
@@ -174,8 +199,9 @@ BEGIN
            IF(r.IsInput, 0, r.QtyUM2) AS CQtyUM2, IF(r.IsInput, 0, r.CostAmt) AS CCostAmt, r.Remark1
       FROM IM_ttRpt r LEFT JOIN CL_tblObjectList o ON o.ObjectID = r.ObjectID LEFT JOIN IM_tblEntry m ON m.MRowID = r.MRowID
       LEFT JOIN IM_tblMove v ON v.MRowID = r.MRowID
-     WHERE r.DocumentDate >= Date1 AND IM_fnIn(r.TransID, TransID) AND IM_fnIn(r.ObjectID, ObjectID)
-       AND IM_fnIn(IFNULL(m.IEModeID, IFNULL(v.IEModeID, '')), IEModeID) AND ((IsIn AND r.IsInput) OR (IsOut AND NOT r.IsInput))
+     WHERE r.DocumentDate >= Date1 AND IM_fnIn(SessionID, 'ADT', r.TransID, TransID) AND IM_fnIn(SessionID, 'CLO', r.ObjectID, ObjectID)
+       AND IM_fnIn(SessionID, 'CLIE', IFNULL(m.IEModeID, IFNULL(v.IEModeID, '')), IEModeID) AND IM_fnIn(SessionID, 'ADU', r.CreatorID, CreatorID)
+       AND ((IsIn AND r.IsInput) OR (IsOut AND NOT r.IsInput))
        AND (NOT IFNULL(IsAway, 0) OR r.TransID IN ('IT', 'IX', 'IN'));
     CALL IM_spRpt_Keep(OutputName, Name);
     SELECT o.* FROM IM_ttOut o ORDER BY o.DocumentDate, o.DocumentID, o.ItemID;
@@ -187,21 +213,24 @@ CREATE PROCEDURE IM_rpt15ImpExp(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date
     IN IEModeID VARCHAR(250), IN IvmAcctID VARCHAR(250), IN StoreID VARCHAR(250), IN LocalID VARCHAR(250), IN ItemGrpID VARCHAR(250),
     IN ItemID VARCHAR(250), IN iData TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    CALL IM_spRpt_List(Date1, Date2, TransID, ObjectID, IEModeID, IvmAcctID, StoreID, LocalID, ItemGrpID, ItemID, iData, 1, 1, 0, OutputName, 'IM_tmp15ImpExp2');
+    CALL IM_spRpt_List(SessionID, Date1, Date2, TransID, ObjectID, IEModeID, IvmAcctID, StoreID, LocalID, ItemGrpID, ItemID, '', '', iData,
+         1, 1, 0, OutputName, 'IM_tmp15ImpExp2');
 END //
 
 CREATE PROCEDURE IM_rpt71Import(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN TransID VARCHAR(250), IN ObjectID VARCHAR(250),
     IN StoreID VARCHAR(250), IN LocalID VARCHAR(250), IN ItemGrpID VARCHAR(250), IN ItemID VARCHAR(250), IN SOID VARCHAR(250),
     IN IsReturn BOOLEAN, IN CreatorID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
-    CALL IM_spRpt_List(Date1, Date2, TransID, ObjectID, '', '', StoreID, LocalID, ItemGrpID, ItemID, NULL, 1, 0, 0, OutputName, 'IM_tmp71Import');
+    CALL IM_spRpt_List(SessionID, Date1, Date2, TransID, ObjectID, '', '', StoreID, LocalID, ItemGrpID, ItemID, SOID, CreatorID, NULL, 1, 0,
+         0, OutputName, 'IM_tmp71Import');
 END //
 
 CREATE PROCEDURE IM_rpt72Export(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN TransID VARCHAR(250), IN ObjectID VARCHAR(250),
     IN StoreID VARCHAR(250), IN LocalID VARCHAR(250), IN ItemGrpID VARCHAR(250), IN ItemID VARCHAR(250), IN SOID VARCHAR(250),
     IN IsReturn BOOLEAN, IN CreatorID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
-    CALL IM_spRpt_List(Date1, Date2, TransID, ObjectID, '', '', StoreID, LocalID, ItemGrpID, ItemID, NULL, 0, 1, 0, OutputName, 'IM_tmp72Export');
+    CALL IM_spRpt_List(SessionID, Date1, Date2, TransID, ObjectID, '', '', StoreID, LocalID, ItemGrpID, ItemID, SOID, CreatorID, NULL, 0, 1,
+         0, OutputName, 'IM_tmp72Export');
 END //
 
 -- IsAway: only the lines of transfers (goods that went away to or came from another store or branch).
@@ -209,8 +238,8 @@ CREATE PROCEDURE IM_rpt73ImpExp(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date
     IN StoreID VARCHAR(250), IN LocalID VARCHAR(250), IN ItemGrpID VARCHAR(250), IN ItemID VARCHAR(250), IN SOID VARCHAR(250),
     IN IsAway BOOLEAN, IN IsReturn BOOLEAN, IN CreatorID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
-    CALL IM_spRpt_List(Date1, Date2, TransID, ObjectID, '', '', StoreID, LocalID, ItemGrpID, ItemID, NULL, 1, 1, IsAway, OutputName,
-         'IM_tmp73ImpExp');
+    CALL IM_spRpt_List(SessionID, Date1, Date2, TransID, ObjectID, '', '', StoreID, LocalID, ItemGrpID, ItemID, SOID, CreatorID, NULL, 1, 1,
+         IsAway, OutputName, 'IM_tmp73ImpExp');
 END //
 
 DELIMITER ;
@@ -224,7 +253,7 @@ CREATE PROCEDURE IM_rpt74Check(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2
     IN StoreID VARCHAR(250), IN LocalID VARCHAR(250), IN ItemGrpID VARCHAR(250), IN ItemID VARCHAR(250), IN IsReturn BOOLEAN,
     IN CreatorID VARCHAR(250), IN OutputName VARCHAR(100))
 BEGIN
-    CALL IM_spRpt_Lines(Date2, '', 0, NULL, '', StoreID, LocalID, ItemGrpID, ItemID, '', '', '', 1, 1, 1, 1, 1, 1, 1);
+    CALL IM_spRpt_Lines(SessionID, Date2, NULL, NULL, '', StoreID, LocalID, ItemGrpID, ItemID, '', '', '', 1, 1, 1, 1, 1, 1, 1);
     DROP TEMPORARY TABLE IF EXISTS IM_ttOut;
     CREATE TEMPORARY TABLE IM_ttOut AS
     SELECT x.*, IF(x.Std2 = 0, 0, ROUND(100 * (x.QtyUM2 - x.Std2) / x.Std2, 2)) AS Diff2, IF(x.Std3 = 0, 0, ROUND(100 * (x.QtyUM3 - x.Std3) / x.Std3, 2)) AS Diff3
@@ -236,7 +265,8 @@ BEGIN
                    IFNULL(m.Factor2, 0) AS Margin2, IFNULL(m.Factor3, 0) AS Margin3
               FROM IM_ttRpt r JOIN GA_tblEntry e ON e.MRowID = r.MRowID JOIN CL_tblItemList c ON c.ItemID = r.ItemID
               LEFT JOIN CL_tblObjectList o ON o.ObjectID = r.ObjectID LEFT JOIN IM_tblMargin m ON m.ItemGrpID = r.ItemGrpID
-             WHERE r.DocumentDate >= Date1 AND IM_fnIn(r.TransID, TransID) AND IM_fnIn(r.ObjectID, ObjectID) AND IM_fnIn(e.CreatorID, CreatorID)) x
+             WHERE r.DocumentDate >= Date1 AND IM_fnIn(SessionID, 'ADT', r.TransID, TransID) AND IM_fnIn(SessionID, 'CLO', r.ObjectID, ObjectID)
+               AND IM_fnIn(SessionID, 'ADU', e.CreatorID, CreatorID)) x
      WHERE (x.Std2 <> 0 AND x.Margin2 <> -1 AND ABS(x.QtyUM2 - x.Std2) > x.Margin2 * x.Std2 / 100)
         OR (x.Std3 <> 0 AND x.Margin3 <> -1 AND ABS(x.QtyUM3 - x.Std3) > x.Margin3 * x.Std3 / 100);
     CALL IM_spRpt_Keep(OutputName, 'IM_tmp74Check');

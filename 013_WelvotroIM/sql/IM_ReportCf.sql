@@ -4,7 +4,7 @@
 
 DELIMITER //
 
-CREATE PROCEDURE IM_spRpt_CfLines(IN Date2 DATE, IN IvmAcctID VARCHAR(250), IN StoreID VARCHAR(250), IN ItemGrpID VARCHAR(250),
+CREATE PROCEDURE IM_spRpt_CfLines(IN SessionID VARCHAR(50), IN Date2 DATE, IN IvmAcctID VARCHAR(250), IN StoreID VARCHAR(250), IN ItemGrpID VARCHAR(250),
     IN ItemID VARCHAR(250), IN ColorID VARCHAR(250), IN SizeID VARCHAR(250))
 BEGIN
     DROP TEMPORARY TABLE IF EXISTS IM_ttCf;
@@ -16,17 +16,18 @@ BEGIN
                    IFNULL(v.SizeID, '') AS SizeID, q.IvmAcctID, IF(q.StoreID = '', h.StoreID, q.StoreID) AS StoreID, q.QtyUM1, q.QtyUM2,
                    q.QtyUM3, q.CostAmt
               FROM IM_tblConfirmItem q JOIN IM_tblConfirm h ON h.MRowID = q.MRowID LEFT JOIN IM_tblEntryItem v ON v.RowID = q.IVDRowID
-             WHERE h.TransID IN ('ID', 'IU') AND h.EntryDate <= Date2) y
+             WHERE h.TransID IN ('ID', 'IU') AND h.EntryDate <= Date2 AND IM_fnBranch(SessionID, 'ADB', h.BranchID)) y
       LEFT JOIN CL_tblItemList c ON c.ItemID = y.ItemID
-     WHERE IM_fnIn(y.IvmAcctID, IvmAcctID) AND IM_fnIn(y.StoreID, StoreID) AND IM_fnIn(IFNULL(c.ItemGrpID, ''), ItemGrpID)
-       AND IM_fnIn(y.ItemID, ItemID) AND IM_fnIn(y.ColorID, ColorID) AND IM_fnIn(y.SizeID, SizeID);
+     WHERE IM_fnIn(SessionID, 'CLA', y.IvmAcctID, IvmAcctID) AND IM_fnIn(SessionID, 'CLS', y.StoreID, StoreID)
+       AND IM_fnIn(SessionID, 'CLIG', IFNULL(c.ItemGrpID, ''), ItemGrpID) AND IM_fnIn(SessionID, 'CLI', y.ItemID, ItemID)
+       AND IM_fnIn(SessionID, 'CLIC', y.ColorID, ColorID) AND IM_fnIn(SessionID, 'CLIZ', y.SizeID, SizeID);
 END //
 
 CREATE PROCEDURE IM_rpt91Trial(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN IvmAcctID VARCHAR(250), IN StoreID VARCHAR(250),
     IN ItemGrpID VARCHAR(250), IN ItemID VARCHAR(250), IN ColorID VARCHAR(250), IN SizeID VARCHAR(250), IN IsBranch BOOLEAN,
     IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    CALL IM_spRpt_CfLines(Date2, IvmAcctID, StoreID, ItemGrpID, ItemID, ColorID, SizeID);
+    CALL IM_spRpt_CfLines(SessionID, Date2, IvmAcctID, StoreID, ItemGrpID, ItemID, ColorID, SizeID);
     DROP TEMPORARY TABLE IF EXISTS IM_ttOut;
     CREATE TEMPORARY TABLE IM_ttOut AS
     SELECT t.*, t.AQtyUM1 + t.BQtyUM1 - t.CQtyUM1 AS DQtyUM1, t.AQtyUM2 + t.BQtyUM2 - t.CQtyUM2 AS DQtyUM2,
@@ -64,7 +65,7 @@ CREATE PROCEDURE IM_rpt92End(IN SessionID VARCHAR(50), IN Date2 DATE, IN IvmAcct
     IN ItemGrpID VARCHAR(250), IN ItemID VARCHAR(250), IN ColorID VARCHAR(250), IN SizeID VARCHAR(250), IN IsBranch BOOLEAN,
     IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    CALL IM_spRpt_CfLines(Date2, IvmAcctID, StoreID, ItemGrpID, ItemID, ColorID, SizeID);
+    CALL IM_spRpt_CfLines(SessionID, Date2, IvmAcctID, StoreID, ItemGrpID, ItemID, ColorID, SizeID);
     DROP TEMPORARY TABLE IF EXISTS IM_ttOut;
     CREATE TEMPORARY TABLE IM_ttOut AS
     SELECT t.*, IF(t.DQtyUM1 = 0, 0, t.DCostAmt / t.DQtyUM1) AS DCostUM1, IF(t.DQtyUM2 = 0, 0, t.DCostAmt / t.DQtyUM2) AS DCostUM2,
@@ -87,7 +88,7 @@ CREATE PROCEDURE IM_rpt94Card(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 
     IN ItemGrpID VARCHAR(250), IN ItemID VARCHAR(250), IN ColorID VARCHAR(250), IN SizeID VARCHAR(250), IN IsBranch BOOLEAN,
     IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    CALL IM_spRpt_CfLines(Date2, IvmAcctID, StoreID, ItemGrpID, ItemID, ColorID, SizeID);
+    CALL IM_spRpt_CfLines(SessionID, Date2, IvmAcctID, StoreID, ItemGrpID, ItemID, ColorID, SizeID);
     DROP TEMPORARY TABLE IF EXISTS IM_ttOut;
     CREATE TEMPORARY TABLE IM_ttOut AS
     SELECT x.*, IF(x.BQtyUM1T = 0, 0, x.BCostAmtT / x.BQtyUM1T) AS BCostUM1T, IF(x.BQtyUM2T = 0, 0, x.BCostAmtT / x.BQtyUM2T) AS BCostUM2T,
@@ -125,9 +126,10 @@ BEGIN
                    i.QtyUM1, IFNULL((SELECT SUM(q.QtyUM1) FROM IM_tblConfirmItem q WHERE q.IVDRowID = i.RowID), 0) AS QtyCf
               FROM IM_tblEntryItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID LEFT JOIN CL_tblObjectList o ON o.ObjectID = e.ObjectID
               LEFT JOIN CL_tblItemList c ON c.ItemID = i.ItemID
-             WHERE e.DocumentDate BETWEEN Date1 AND Date2 AND IM_fnIn(e.TransID, TransID) AND IM_fnIn(i.StoreID, StoreID)
-               AND IM_fnIn(IFNULL(c.ItemGrpID, ''), ItemGrpID) AND IM_fnIn(i.ItemID, ItemID) AND IM_fnIn(i.ColorID, ColorID)
-               AND IM_fnIn(i.SizeID, SizeID)) x
+             WHERE e.DocumentDate BETWEEN Date1 AND Date2 AND IM_fnBranch(SessionID, 'ADB', e.BranchID)
+               AND IM_fnIn(SessionID, 'ADT', e.TransID, TransID) AND IM_fnIn(SessionID, 'CLS', i.StoreID, StoreID)
+               AND IM_fnIn(SessionID, 'CLIG', IFNULL(c.ItemGrpID, ''), ItemGrpID) AND IM_fnIn(SessionID, 'CLI', i.ItemID, ItemID)
+               AND IM_fnIn(SessionID, 'CLIC', i.ColorID, ColorID) AND IM_fnIn(SessionID, 'CLIZ', i.SizeID, SizeID)) x
      WHERE NOT IFNULL(IsRemain, 0) OR x.QtyUM1 > x.QtyCf;
     CALL IM_spRpt_Keep(OutputName, 'IM_tmp96Check2');
     SELECT o.* FROM IM_ttOut o ORDER BY o.DocumentDate, o.DocumentID, o.ItemID;

@@ -5,10 +5,10 @@
 
 DELIMITER //
 
--- The count lines (IST) from Date1 to Date2: counted (QtyCount) against the book of the store on the count's date (QtyBook) and the
--- difference (QtyDiff, to adjust); IsDiff keeps only the lines with a difference.
-CREATE PROCEDURE IM_spRpt_Record(IN Date1 DATE, IN Date2 DATE, IN StoreID VARCHAR(250), IN ItemGrpID VARCHAR(250), IN ItemID VARCHAR(250),
-    IN IsDiff BOOLEAN, IN OutputName VARCHAR(100), IN Name VARCHAR(50))
+-- The count lines (IST) from Date1 to Date2 of the data layer iData (and the common one): counted (QtyCount) against the book of the
+-- store on the count's date (QtyBook) and the difference (QtyDiff, to adjust); IsDiff keeps only the lines with a difference.
+CREATE PROCEDURE IM_spRpt_Record(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN IvmAcctID VARCHAR(250), IN StoreID VARCHAR(250),
+    IN ItemGrpID VARCHAR(250), IN ItemID VARCHAR(250), IN iData TINYINT, IN IsDiff BOOLEAN, IN OutputName VARCHAR(100), IN Name VARCHAR(50))
 BEGIN
     DROP TEMPORARY TABLE IF EXISTS IM_ttOut;
     CREATE TEMPORARY TABLE IM_ttOut AS
@@ -19,8 +19,10 @@ BEGIN
                             WHERE l.ItemID = i.ItemID AND l.StoreID = i.StoreID AND l.ColorID = i.ColorID AND l.SizeID = i.SizeID
                               AND g.DocumentDate <= e.DocumentDate), 0) AS QtyBook
               FROM IM_tblRecordItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID LEFT JOIN CL_tblItemList c ON c.ItemID = i.ItemID
-             WHERE e.DocumentDate BETWEEN Date1 AND Date2 AND i.ItemID <> '' AND IM_fnIn(i.StoreID, StoreID)
-               AND IM_fnIn(IFNULL(c.ItemGrpID, ''), ItemGrpID) AND IM_fnIn(i.ItemID, ItemID)) x
+             WHERE e.DocumentDate BETWEEN Date1 AND Date2 AND i.ItemID <> '' AND e.iData IN (1, IFNULL(iData, e.iData))
+               AND IM_fnBranch(SessionID, 'ADB', e.BranchID) AND IM_fnIn(SessionID, 'CLA', i.IvmAcctID, IvmAcctID)
+               AND IM_fnIn(SessionID, 'CLS', i.StoreID, StoreID) AND IM_fnIn(SessionID, 'CLIG', IFNULL(c.ItemGrpID, ''), ItemGrpID)
+               AND IM_fnIn(SessionID, 'CLI', i.ItemID, ItemID)) x
      WHERE NOT IFNULL(IsDiff, 0) OR x.QtyCount <> x.QtyBook;
     CALL IM_spRpt_Keep(OutputName, Name);
     SELECT o.* FROM IM_ttOut o ORDER BY o.DocumentDate, o.DocumentID, o.StoreID, o.ItemID;
@@ -30,13 +32,13 @@ END //
 CREATE PROCEDURE IM_rpt27Record(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN IvmAcctID VARCHAR(250), IN StoreID VARCHAR(250),
     IN ItemGrpID VARCHAR(250), IN ItemID VARCHAR(250), IN iData TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    CALL IM_spRpt_Record(Date1, Date2, StoreID, ItemGrpID, ItemID, 0, OutputName, 'IM_tmp27Record2');
+    CALL IM_spRpt_Record(SessionID, Date1, Date2, IvmAcctID, StoreID, ItemGrpID, ItemID, iData, 0, OutputName, 'IM_tmp27Record2');
 END //
 
 CREATE PROCEDURE IM_rptRecordAdj(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN IvmAcctID VARCHAR(250), IN StoreID VARCHAR(250),
     IN ItemGrpID VARCHAR(250), IN ItemID VARCHAR(250), IN iData TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    CALL IM_spRpt_Record(Date1, Date2, StoreID, ItemGrpID, ItemID, 1, OutputName, 'IM_tmpRecordAdj2');
+    CALL IM_spRpt_Record(SessionID, Date1, Date2, IvmAcctID, StoreID, ItemGrpID, ItemID, iData, 1, OutputName, 'IM_tmpRecordAdj2');
 END //
 
 -- Each item's receipts and issues from Date1 to Date2 by kind: bought or made (II), by transfer (IT, IN), adjusted (IA), and the
@@ -44,7 +46,7 @@ END //
 CREATE PROCEDURE IM_rpt29Analysis(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN IvmAcctID VARCHAR(250), IN StoreID VARCHAR(250),
     IN ItemGrpID VARCHAR(250), IN ItemID VARCHAR(250), IN iData TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    CALL IM_spRpt_Lines(Date2, '', 0, iData, IvmAcctID, StoreID, '', ItemGrpID, ItemID, '', '', '', 0, 0, 0, 0, 0, 0, 0);
+    CALL IM_spRpt_Lines(SessionID, Date2, NULL, iData, IvmAcctID, StoreID, '', ItemGrpID, ItemID, '', '', '', 0, 0, 0, 0, 0, 0, 0);
     DROP TEMPORARY TABLE IF EXISTS IM_ttOut;
     CREATE TEMPORARY TABLE IM_ttOut AS
     SELECT t.*, t.AQtyUM1 + t.BQtyUM1 + t.BQtyMove + t.BQtyAlter - t.CQtyUM1 - t.CQtyMove - t.CQtyAlter AS DQtyUM1,
@@ -69,10 +71,10 @@ END //
 
 -- The stock lines from Date1 to Date2 that carry an identity code (IM77: by code and date), of the adjustment vouchers (IM83), or of
 -- the documents carried by a truck (IM84: DevTruckID), one row a line.
-CREATE PROCEDURE IM_spRpt_Some(IN Date1 DATE, IN Date2 DATE, IN iData TINYINT, IN IvmAcctID VARCHAR(250), IN StoreID VARCHAR(250),
-    IN ItemGrpID VARCHAR(250), IN ItemID VARCHAR(250), IN Kind CHAR(2), IN OutputName VARCHAR(100), IN Name VARCHAR(50))
+CREATE PROCEDURE IM_spRpt_Some(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN iData TINYINT, IN IvmAcctID VARCHAR(250),
+    IN StoreID VARCHAR(250), IN ItemGrpID VARCHAR(250), IN ItemID VARCHAR(250), IN Kind CHAR(2), IN OutputName VARCHAR(100), IN Name VARCHAR(50))
 BEGIN
-    CALL IM_spRpt_Lines(Date2, '', 0, iData, IvmAcctID, StoreID, '', ItemGrpID, ItemID, '', '', '', 1, 1, 1, 0, 0, 0, 1);
+    CALL IM_spRpt_Lines(SessionID, Date2, NULL, iData, IvmAcctID, StoreID, '', ItemGrpID, ItemID, '', '', '', 1, 1, 1, 0, 0, 0, 1);
     DROP TEMPORARY TABLE IF EXISTS IM_ttOut;
     CREATE TEMPORARY TABLE IM_ttOut AS
     SELECT r.MRowID, r.DocumentID, r.DocumentDate, r.TransID, r.Memo1, r.ObjectID, IFNULL(o.ObjectName1, '') AS ObjectName1, x.IdentityID,
@@ -92,19 +94,19 @@ END //
 CREATE PROCEDURE IM_rpt77Trace(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN IvmAcctID VARCHAR(250), IN StoreID VARCHAR(250),
     IN ItemGrpID VARCHAR(250), IN ItemID VARCHAR(250), IN iData TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    CALL IM_spRpt_Some(Date1, Date2, iData, IvmAcctID, StoreID, ItemGrpID, ItemID, 'ID', OutputName, 'IM_tmp77Trace2');
+    CALL IM_spRpt_Some(SessionID, Date1, Date2, iData, IvmAcctID, StoreID, ItemGrpID, ItemID, 'ID', OutputName, 'IM_tmp77Trace2');
 END //
 
 CREATE PROCEDURE IM_rpt83AlterTrial(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN IvmAcctID VARCHAR(250), IN StoreID VARCHAR(250),
     IN ItemGrpID VARCHAR(250), IN ItemID VARCHAR(250), IN iData TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    CALL IM_spRpt_Some(Date1, Date2, iData, IvmAcctID, StoreID, ItemGrpID, ItemID, 'IA', OutputName, 'IM_tmp83AlterTrial2');
+    CALL IM_spRpt_Some(SessionID, Date1, Date2, iData, IvmAcctID, StoreID, ItemGrpID, ItemID, 'IA', OutputName, 'IM_tmp83AlterTrial2');
 END //
 
 CREATE PROCEDURE IM_rpt84Truck(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN IvmAcctID VARCHAR(250), IN StoreID VARCHAR(250),
     IN ItemGrpID VARCHAR(250), IN ItemID VARCHAR(250), IN iData TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    CALL IM_spRpt_Some(Date1, Date2, iData, IvmAcctID, StoreID, ItemGrpID, ItemID, 'TR', OutputName, 'IM_tmp84Truck2');
+    CALL IM_spRpt_Some(SessionID, Date1, Date2, iData, IvmAcctID, StoreID, ItemGrpID, ItemID, 'TR', OutputName, 'IM_tmp84Truck2');
 END //
 
 DELIMITER ;

@@ -29,9 +29,13 @@ BEGIN
                             WHERE v.IRSRowID = i.RowID AND g.DocumentDate BETWEEN Date1 AND Date2), 0) AS CQtyUM1
               FROM IM_tblRequireItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID JOIN IM_tblRequire q ON q.MRowID = e.MRowID
               LEFT JOIN CL_tblObjectList o ON o.ObjectID = e.ObjectID LEFT JOIN CL_tblItemList c ON c.ItemID = i.ItemID
-             WHERE e.TransID = TransID AND e.DocumentDate <= Date2 AND IM_fnIn(q.TransIV, TransIV) AND IM_fnIn(e.ObjectID, ObjectID)
-               AND IM_fnIn(e.DocumentID, RSID) AND IM_fnIn(i.SOMRowID, SOID) AND IM_fnIn(i.POMRowID, POID) AND IM_fnIn(i.MOMRowID, MOID)
-               AND IM_fnIn(i.ItemID, ItemID) AND IM_fnIn(i.ColorID, ColorID) AND IM_fnIn(i.SizeID, SizeID)) x;
+             WHERE e.TransID = TransID AND e.DocumentDate <= Date2 AND IM_fnBranch(SessionID, 'ADB', e.BranchID)
+               AND IM_fnIn(SessionID, 'ADT', q.TransIV, TransIV) AND IM_fnIn(SessionID, 'CLO', e.ObjectID, ObjectID)
+               AND IM_fnIn(SessionID, 'RS', e.DocumentID, RSID)
+               AND IM_fnIn(SessionID, 'SO', IFNULL((SELECT s.OrderID FROM SM_tblOrder s WHERE s.MRowID = i.SOMRowID), ''), SOID)
+               AND IM_fnIn(SessionID, 'PO', i.POMRowID, POID) AND IM_fnIn(SessionID, 'PR', i.MOMRowID, MOID)
+               AND IM_fnIn(SessionID, 'CLI', i.ItemID, ItemID) AND IM_fnIn(SessionID, 'CLIC', i.ColorID, ColorID)
+               AND IM_fnIn(SessionID, 'CLIZ', i.SizeID, SizeID)) x;
     DELETE o FROM IM_ttOut o
      WHERE (IFNULL(iRS, 1) = 1 AND o.iClosed <> 0) OR (iRS = 2 AND o.DocumentDate < Date1) OR (iRS = 3 AND o.DQtyUM1 <= 0);
     CALL IM_spRpt_Keep(OutputName, Name);
@@ -75,8 +79,10 @@ BEGIN
                               AND g.DocumentDate BETWEEN Date1 AND Date2), 0) AS CQtyUM1
               FROM IM_tblMoveItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID LEFT JOIN CL_tblObjectList o ON o.ObjectID = e.ObjectID
               LEFT JOIN CL_tblItemList c ON c.ItemID = i.ItemID
-             WHERE e.TransID = 'IX' AND e.DocumentDate <= Date2 AND IM_fnIn(e.ObjectID, ObjectID) AND IM_fnIn(e.DocumentID, RSID)
-               AND IM_fnIn(i.ItemID, ItemID) AND IM_fnIn(i.ColorID, ColorID) AND IM_fnIn(i.SizeID, SizeID)
+             WHERE e.TransID = 'IX' AND e.DocumentDate <= Date2 AND IM_fnBranch(SessionID, 'ADB', e.BranchID)
+               AND IM_fnIn(SessionID, 'CLO', e.ObjectID, ObjectID) AND IM_fnIn(SessionID, 'RS', e.DocumentID, RSID)
+               AND IM_fnIn(SessionID, 'CLI', i.ItemID, ItemID) AND IM_fnIn(SessionID, 'CLIC', i.ColorID, ColorID)
+               AND IM_fnIn(SessionID, 'CLIZ', i.SizeID, SizeID)
              GROUP BY e.MRowID, e.DocumentID, e.DocumentDate, e.TransID, e.Memo1, e.ObjectID, o.ObjectName1, e.BranchID, e.iClosed, i.ItemID,
                    i.ColorID, i.SizeID) x;
     DELETE o FROM IM_ttOut o
@@ -101,10 +107,11 @@ BEGIN
                    i.StoreID, i.Remark1, i.QtyUM1, IM_fnQtyRS(i.RowID) AS QtyIV
               FROM IM_tblRequireItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID JOIN IM_tblRequire q ON q.MRowID = e.MRowID
               LEFT JOIN CL_tblObjectList o ON o.ObjectID = e.ObjectID LEFT JOIN CL_tblItemList c ON c.ItemID = i.ItemID
-             WHERE e.TransID = TransID AND IFNULL(q.DevDate, e.DocumentDate) BETWEEN Date1 AND Date2 AND IM_fnIn(q.TransIV, TransIV)
-               AND IM_fnIn(e.ObjectID, ObjectID) AND IM_fnIn(q.AssignTo, AssignTo) AND IM_fnIn(q.DevTruckID, TruckID)
-               AND IM_fnIn(e.DocumentID, EntryID) AND IM_fnIn(i.StoreID, StoreID) AND IM_fnIn(IFNULL(c.ItemGrpID, ''), ItemGrpID)
-               AND IM_fnIn(i.ItemID, ItemID)) x;
+             WHERE e.TransID = TransID AND IFNULL(q.DevDate, e.DocumentDate) BETWEEN Date1 AND Date2 AND IM_fnBranch(SessionID, 'ADB', e.BranchID)
+               AND IM_fnIn(SessionID, 'ADT', q.TransIV, TransIV) AND IM_fnIn(SessionID, 'CLO', e.ObjectID, ObjectID)
+               AND IM_fnIn(SessionID, 'ADU', q.AssignTo, AssignTo) AND IM_fnIn(SessionID, 'CLT', q.DevTruckID, TruckID)
+               AND IM_fnIn(SessionID, 'RS', e.DocumentID, EntryID) AND IM_fnIn(SessionID, 'CLS', i.StoreID, StoreID)
+               AND IM_fnIn(SessionID, 'CLIG', IFNULL(c.ItemGrpID, ''), ItemGrpID) AND IM_fnIn(SessionID, 'CLI', i.ItemID, ItemID)) x;
     CALL IM_spRpt_Keep(OutputName, 'IM_tmp456sch2');
     SELECT o.* FROM IM_ttOut o ORDER BY o.DevDate, o.DocumentID, o.ItemID;
     DROP TEMPORARY TABLE IF EXISTS IM_ttOut;
@@ -114,7 +121,8 @@ DELIMITER ;
 
 DELIMITER //
 
--- The lines of the transfers (IT, IX, IN) from Date1 to Date2 between sender ObjectID1 and receiver ObjectID2.
+-- The lines of the transfers (IT, IX, IN) from Date1 to Date2 between sender ObjectID1 and receiver ObjectID2, from the branches of the
+-- picker ADB1 to those of ADB2 (both sent by the session).
 CREATE PROCEDURE IM_rpt81MoveList(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN ObjectID1 VARCHAR(250), IN ObjectID2 VARCHAR(250),
     IN ItemGrpID VARCHAR(250), IN ItemID VARCHAR(250), IN iData TINYINT, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
@@ -127,8 +135,10 @@ BEGIN
       FROM IM_tblMoveItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID JOIN IM_tblMove m ON m.MRowID = e.MRowID
       LEFT JOIN CL_tblObjectList o1 ON o1.ObjectID = e.ObjectID LEFT JOIN CL_tblObjectList o2 ON o2.ObjectID = m.ObjectID2
       LEFT JOIN CL_tblItemList c ON c.ItemID = i.ItemID
-     WHERE e.DocumentDate BETWEEN Date1 AND Date2 AND e.iData IN (1, IFNULL(iData, e.iData)) AND IM_fnIn(e.ObjectID, ObjectID1)
-       AND IM_fnIn(m.ObjectID2, ObjectID2) AND IM_fnIn(IFNULL(c.ItemGrpID, ''), ItemGrpID) AND IM_fnIn(i.ItemID, ItemID) AND i.ItemID <> '';
+     WHERE e.DocumentDate BETWEEN Date1 AND Date2 AND e.iData IN (1, IFNULL(iData, e.iData)) AND IM_fnBranch(SessionID, 'ADB1', e.BranchID)
+       AND IM_fnBranch(SessionID, 'ADB2', m.BranchID2) AND IM_fnIn(SessionID, 'CLO1', e.ObjectID, ObjectID1)
+       AND IM_fnIn(SessionID, 'CLO2', m.ObjectID2, ObjectID2) AND IM_fnIn(SessionID, 'CLIG', IFNULL(c.ItemGrpID, ''), ItemGrpID)
+       AND IM_fnIn(SessionID, 'CLI', i.ItemID, ItemID) AND i.ItemID <> '';
     CALL IM_spRpt_Keep(OutputName, 'IM_tmp81MoveList');
     SELECT o.* FROM IM_ttOut o ORDER BY o.DocumentDate, o.DocumentID, o.ItemID;
     DROP TEMPORARY TABLE IF EXISTS IM_ttOut;
@@ -151,9 +161,11 @@ BEGIN
               FROM IM_tblMoveItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID JOIN IM_tblMove m ON m.MRowID = e.MRowID
               LEFT JOIN CL_tblObjectList o1 ON o1.ObjectID = e.ObjectID LEFT JOIN CL_tblObjectList o2 ON o2.ObjectID = m.ObjectID2
               LEFT JOIN CL_tblItemList c ON c.ItemID = i.ItemID
-             WHERE e.TransID = 'IX' AND e.DocumentDate <= Date2 AND e.iData IN (1, IFNULL(iData, e.iData)) AND IM_fnIn(e.DocumentID, IXID)
-               AND IM_fnIn(e.ObjectID, ObjectID1) AND IM_fnIn(m.ObjectID2, ObjectID2) AND IM_fnIn(IFNULL(c.ItemGrpID, ''), ItemGrpID)
-               AND IM_fnIn(i.ItemID, ItemID)
+             WHERE e.TransID = 'IX' AND e.DocumentDate <= Date2 AND e.iData IN (1, IFNULL(iData, e.iData))
+               AND IM_fnBranch(SessionID, 'ADB1', e.BranchID) AND IM_fnBranch(SessionID, 'ADB2', m.BranchID2)
+               AND IM_fnIn(SessionID, 'IX', e.DocumentID, IXID) AND IM_fnIn(SessionID, 'CLO1', e.ObjectID, ObjectID1)
+               AND IM_fnIn(SessionID, 'CLO2', m.ObjectID2, ObjectID2) AND IM_fnIn(SessionID, 'CLIG', IFNULL(c.ItemGrpID, ''), ItemGrpID)
+               AND IM_fnIn(SessionID, 'CLI', i.ItemID, ItemID)
              GROUP BY e.MRowID, e.DocumentID, e.DocumentDate, e.TransID, e.Memo1, e.ObjectID, o1.ObjectName1, m.ObjectID2, o2.ObjectName1,
                    e.BranchID, m.BranchID2, i.ItemID) x;
     DROP TEMPORARY TABLE IF EXISTS IM_ttDone;
@@ -173,7 +185,7 @@ DELIMITER //
 -- What went out to each machine (IM85, by MachineID) or project (IM86, by OffAcctID and ProjID) from Date1 to Date2: the lines of the
 -- issues for use, per item (IsQty: quantities only, the value left at 0). As MM43/MM44: the IE vouchers a user typed (SysID '') and
 -- MM's issues to orders (ME, OE) less their returns (MI, OI); not the system's adjustments and clearings (IMZA/IMZB, IMZE, IMZ, MOC).
-CREATE PROCEDURE IM_spRpt_Use(IN Date1 DATE, IN Date2 DATE, IN BranchID VARCHAR(10), IN IsBranch BOOLEAN, IN iData TINYINT,
+CREATE PROCEDURE IM_spRpt_Use(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN iData TINYINT,
     IN MachineID VARCHAR(250), IN OffAcctID VARCHAR(250), IN ProjID VARCHAR(250), IN ItemGrpID VARCHAR(250), IN ItemID VARCHAR(250),
     IN IsQty BOOLEAN, IN OutputName VARCHAR(100), IN Name VARCHAR(50))
 BEGIN
@@ -185,9 +197,10 @@ BEGIN
       FROM IM_tblEntryItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID LEFT JOIN CL_tblItemList c ON c.ItemID = i.ItemID
      WHERE e.DocumentDate BETWEEN Date1 AND Date2 AND e.iData IN (1, IFNULL(iData, e.iData))
        AND e.TransID IN ('IE', 'ME', 'MI', 'OE', 'OI') AND e.SysID = ''
-       AND (NOT IFNULL(IsBranch, 0) OR IFNULL(BranchID, '') = '' OR e.BranchID = BranchID)
-       AND IF(MachineID IS NULL, i.ProjID <> '' OR i.OffAcctID <> '', i.MachineID <> '') AND IM_fnIn(i.MachineID, MachineID)
-       AND IM_fnIn(i.OffAcctID, OffAcctID) AND IM_fnIn(i.ProjID, ProjID) AND IM_fnIn(IFNULL(c.ItemGrpID, ''), ItemGrpID) AND IM_fnIn(i.ItemID, ItemID)
+       AND IM_fnBranch(SessionID, 'ADB', e.BranchID) AND IF(MachineID IS NULL, i.ProjID <> '' OR i.OffAcctID <> '', i.MachineID <> '')
+       AND IM_fnIn(SessionID, 'EEL', i.MachineID, MachineID) AND IM_fnIn(SessionID, 'CLA', i.OffAcctID, OffAcctID)
+       AND IM_fnIn(SessionID, 'CLR', i.ProjID, ProjID) AND IM_fnIn(SessionID, 'CLIG', IFNULL(c.ItemGrpID, ''), ItemGrpID)
+       AND IM_fnIn(SessionID, 'CLI', i.ItemID, ItemID)
      GROUP BY i.MachineID, i.OffAcctID, i.ProjID, i.ItemID;
     CALL IM_spRpt_Keep(OutputName, Name);
     SELECT o.* FROM IM_ttOut o ORDER BY o.MachineID, o.OffAcctID, o.ProjID, o.ItemID;
@@ -197,21 +210,21 @@ END //
 CREATE PROCEDURE IM_rpt85Machine(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN MachineID VARCHAR(250), IN ItemGrpID VARCHAR(250),
     IN ItemID VARCHAR(250), IN iData TINYINT, IN IsQty BOOLEAN, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    CALL IM_spRpt_Use(Date1, Date2, '', 0, iData, IFNULL(MachineID, ''), '', '', ItemGrpID, ItemID, IsQty, OutputName, 'IM_tmp85Machine2');
+    CALL IM_spRpt_Use(SessionID, Date1, Date2, iData, IFNULL(MachineID, ''), '', '', ItemGrpID, ItemID, IsQty, OutputName, 'IM_tmp85Machine2');
 END //
 
 CREATE PROCEDURE IM_rpt86Project(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN OffAcctID VARCHAR(250), IN ProjID VARCHAR(250),
     IN ItemGrpID VARCHAR(250), IN ItemID VARCHAR(250), IN iData TINYINT, IN IsQty BOOLEAN, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN,
     IN OutputName VARCHAR(100))
 BEGIN
-    CALL IM_spRpt_Use(Date1, Date2, '', 0, iData, NULL, OffAcctID, ProjID, ItemGrpID, ItemID, IsQty, OutputName, 'IM_tmp86Project2');
+    CALL IM_spRpt_Use(SessionID, Date1, Date2, iData, NULL, OffAcctID, ProjID, ItemGrpID, ItemID, IsQty, OutputName, 'IM_tmp86Project2');
 END //
 
 -- The stock at Date2 of each sales order (SOMRowID, its number SOID) and item, with its value and unit costs (IsQty: quantities only).
 CREATE PROCEDURE IM_rpt89History(IN SessionID VARCHAR(50), IN Date2 DATE, IN IvmAcctID VARCHAR(250), IN StoreID VARCHAR(250),
     IN ItemGrpID VARCHAR(250), IN ItemID VARCHAR(250), IN iData TINYINT, IN IsQty BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    CALL IM_spRpt_Lines(Date2, '', 0, iData, IvmAcctID, StoreID, '', ItemGrpID, ItemID, '', '', '', 1, 1, 0, 0, 0, 0, 0);
+    CALL IM_spRpt_Lines(SessionID, Date2, NULL, iData, IvmAcctID, StoreID, '', ItemGrpID, ItemID, '', '', '', 1, 1, 0, 0, 0, 0, 0);
     DROP TEMPORARY TABLE IF EXISTS IM_ttOut;
     CREATE TEMPORARY TABLE IM_ttOut AS
     SELECT t.*, IF(t.QtyUM1 = 0, 0, t.CostAmt / t.QtyUM1) AS CostUM1, IF(t.QtyUM2 = 0, 0, t.CostAmt / t.QtyUM2) AS CostUM2,

@@ -66,19 +66,23 @@ BEGIN
 END //
 
 -- A clean-up voucher (IE, SysID IMZ) dated DocumentDate that takes out the value left on items whose stock is 0 there, against
--- the cost account of the item's group (IM_tblViewScale).
+-- the cost account of the item's group (IM_tblViewScale). Without IsAcct the stock and value span the item's stock accounts, as
+-- the average does; each account's value then goes out on its own line.
 CREATE PROCEDURE IM_spViewAvg_Scale(IN MRowID VARCHAR(20), IN DocumentID VARCHAR(50), IN DocumentDate DATE, IN Memo1 VARCHAR(250),
     IN BranchID VARCHAR(10), IN iData TINYINT, IN IsBranch BOOLEAN, IN IsAcct BOOLEAN, IN IsLot BOOLEAN, IN CreatorID VARCHAR(20))
 BEGIN
     DROP TEMPORARY TABLE IF EXISTS IM_ttScale;
     CREATE TEMPORARY TABLE IM_ttScale AS
-    SELECT i.ItemID, i.ColorID, i.SizeID, i.StoreID, i.IvmAcctID, IF(IFNULL(IsLot, 0), i.LotID, '') AS LotID,
-           SUM(IF(i.IsInput, 1, -1) * i.QtyUM1) AS Qty, SUM(IF(i.IsInput, 1, -1) * i.CostAmt) AS Amt
-      FROM IM_tblEntryItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID
-     WHERE e.DocumentDate <= DocumentDate AND e.iData IN (1, IFNULL(iData, e.iData))
-       AND (NOT IFNULL(IsBranch, 0) OR IFNULL(BranchID, '') = '' OR e.BranchID = BranchID)
-     GROUP BY i.ItemID, i.ColorID, i.SizeID, i.StoreID, i.IvmAcctID, IF(IFNULL(IsLot, 0), i.LotID, '');
-    IF EXISTS (SELECT 1 FROM IM_ttScale s WHERE s.Qty = 0 AND s.Amt <> 0) THEN
+    SELECT t.*, SUM(t.Qty) OVER w AS GQty, SUM(t.Amt) OVER w AS GAmt
+      FROM (SELECT i.ItemID, i.ColorID, i.SizeID, i.StoreID, i.IvmAcctID, IF(IFNULL(IsLot, 0), i.LotID, '') AS LotID,
+                   SUM(IF(i.IsInput, 1, -1) * i.QtyUM1) AS Qty, SUM(IF(i.IsInput, 1, -1) * i.CostAmt) AS Amt
+              FROM IM_tblEntryItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID
+             WHERE e.DocumentDate <= DocumentDate AND e.iData IN (1, IFNULL(iData, e.iData))
+               AND (NOT IFNULL(IsBranch, 0) OR IFNULL(BranchID, '') = '' OR e.BranchID = BranchID)
+             GROUP BY i.ItemID, i.ColorID, i.SizeID, i.StoreID, i.IvmAcctID, IF(IFNULL(IsLot, 0), i.LotID, '')) t
+    WINDOW w AS (PARTITION BY t.ItemID, t.ColorID, t.SizeID, t.StoreID, t.LotID, IF(IFNULL(IsAcct, 0), t.IvmAcctID, ''));
+    DELETE s FROM IM_ttScale s WHERE s.GQty <> 0 OR s.GAmt = 0 OR s.Amt = 0;
+    IF EXISTS (SELECT 1 FROM IM_ttScale s) THEN
         INSERT INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, EntryTime, Memo1, BranchID, TransID, iData, SysID, CreatorID)
         VALUES (MRowID, IFNULL(DocumentID, ''), DocumentDate, NOW(), IFNULL(Memo1, ''), IFNULL(BranchID, ''), 'IE', IFNULL(iData, 1), 'IMZ',
                 IFNULL(CreatorID, ''));
@@ -86,20 +90,19 @@ BEGIN
         INSERT INTO IM_tblEntryItem (RowID, MRowID, ItemID, ColorID, SizeID, LotID, CostAmt, StoreID, IvmAcctID, OffAcctID, ProjID, JobID, IsInput, iRow)
         SELECT LEFT(REPLACE(UUID(), '-', ''), 20), MRowID, s.ItemID, s.ColorID, s.SizeID, s.LotID, s.Amt, s.StoreID, s.IvmAcctID,
                IFNULL(v.CostAcctID, ''), IFNULL(v.ProjID, ''), IFNULL(v.JobID, ''), 0, 0
-          FROM IM_ttScale s LEFT JOIN CL_tblItemList c ON c.ItemID = s.ItemID LEFT JOIN IM_tblViewScale v ON v.ItemGrpID = c.ItemGrpID
-         WHERE s.Qty = 0 AND s.Amt <> 0;
+          FROM IM_ttScale s LEFT JOIN CL_tblItemList c ON c.ItemID = s.ItemID LEFT JOIN IM_tblViewScale v ON v.ItemGrpID = c.ItemGrpID;
     END IF;
     DROP TEMPORARY TABLE IF EXISTS IM_ttScale;
 END //
 
--- Deletes the clean-up vouchers (SysID IMZ) of the periods PeriodID1..PeriodID2 (yyyy/MM).
+-- Deletes the clean-up vouchers (SysID IMZ) of the periods PeriodID1..PeriodID2 (yyyy/MM) in the data layer iData.
 CREATE PROCEDURE IM_spViewAvg_Del(IN PeriodID1 VARCHAR(10), IN PeriodID2 VARCHAR(10), IN BranchID VARCHAR(10), IN IsBranch BOOLEAN,
     IN iData TINYINT, IN UserID VARCHAR(20), IN MenuID VARCHAR(10))
 BEGIN
     DROP TEMPORARY TABLE IF EXISTS IM_ttDel;
     CREATE TEMPORARY TABLE IM_ttDel AS
     SELECT e.MRowID FROM GA_tblEntry e
-     WHERE e.SysID = 'IMZ' AND DATE_FORMAT(e.DocumentDate, '%Y/%m') BETWEEN PeriodID1 AND PeriodID2
+     WHERE e.SysID = 'IMZ' AND DATE_FORMAT(e.DocumentDate, '%Y/%m') BETWEEN PeriodID1 AND PeriodID2 AND e.iData = IFNULL(iData, e.iData)
        AND (NOT IFNULL(IsBranch, 0) OR IFNULL(BranchID, '') = '' OR e.BranchID = BranchID);
     DELETE i FROM IM_tblEntryItem i JOIN IM_ttDel d ON d.MRowID = i.MRowID;
     DELETE m FROM IM_tblEntry m JOIN IM_ttDel d ON d.MRowID = m.MRowID;

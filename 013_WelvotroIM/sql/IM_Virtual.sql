@@ -5,10 +5,10 @@
 
 DELIMITER //
 
-CREATE PROCEDURE IM_spRpt_Virtual(IN Date2 DATE, IN BranchID VARCHAR(10), IN IsBranch BOOLEAN, IN iData TINYINT, IN StoreID VARCHAR(250),
+CREATE PROCEDURE IM_spRpt_Virtual(IN SessionID VARCHAR(50), IN Date2 DATE, IN BranchID VARCHAR(10), IN iData TINYINT, IN StoreID VARCHAR(250),
     IN ItemGrpID VARCHAR(250), IN ItemID VARCHAR(250), IN IsPO BOOLEAN, IN IsMF BOOLEAN, IN IsME BOOLEAN, IN IsSO TINYINT)
 BEGIN
-    CALL IM_spRpt_Lines(Date2, BranchID, IsBranch, iData, '', StoreID, '', ItemGrpID, ItemID, '', '', '', 0, 0, 0, 0, 0, 0, 0);
+    CALL IM_spRpt_Lines(SessionID, Date2, BranchID, iData, '', StoreID, '', ItemGrpID, ItemID, '', '', '', 0, 0, 0, 0, 0, 0, 0);
     DROP TEMPORARY TABLE IF EXISTS IM_ttOrd;
     CREATE TEMPORARY TABLE IM_ttOrd (ItemID VARCHAR(50), Kind CHAR(2), Qty DECIMAL(18,4));
     IF IFNULL(IsPO, 0) THEN
@@ -31,8 +31,8 @@ BEGIN
                                           WHERE NOT r.IsInput AND x.SOMRowID = d.MRowID AND r.ItemID = d.ItemID), 0)
           FROM SM_tblOrderItem d JOIN SM_tblOrder o ON o.MRowID = d.MRowID WHERE DATE(o.OrderDate) <= Date2 AND (IsSO = 1 OR d.IsReserve);
     END IF;
-    DELETE o FROM IM_ttOrd o WHERE o.Qty <= 0 OR NOT IM_fnIn(o.ItemID, ItemID)
-        OR NOT IM_fnIn(IFNULL((SELECT c.ItemGrpID FROM CL_tblItemList c WHERE c.ItemID = o.ItemID), ''), ItemGrpID);
+    DELETE o FROM IM_ttOrd o WHERE o.Qty <= 0 OR NOT IM_fnIn(SessionID, 'CLI', o.ItemID, ItemID)
+        OR NOT IM_fnIn(SessionID, 'CLIG', IFNULL((SELECT c.ItemGrpID FROM CL_tblItemList c WHERE c.ItemID = o.ItemID), ''), ItemGrpID);
     DROP TEMPORARY TABLE IF EXISTS IM_ttVir;
     CREATE TEMPORARY TABLE IM_ttVir AS
     SELECT k.ItemID, IFNULL(c.ItemName1, '') AS ItemName1, IFNULL(c.ItemGrpID, '') AS ItemGrpID, IFNULL(c.UMID1, '') AS UMID1,
@@ -54,7 +54,7 @@ CREATE PROCEDURE IM_rpt19Virtual(IN SessionID VARCHAR(50), IN Date2 DATE, IN Bra
     IN ItemGrpID VARCHAR(250), IN ItemID VARCHAR(250), IN iData TINYINT, IN IsPO BOOLEAN, IN IsMF BOOLEAN, IN IsME BOOLEAN, IN IsSO TINYINT,
     IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    CALL IM_spRpt_Virtual(Date2, BranchID, IsBranch, iData, StoreID, ItemGrpID, ItemID, IsPO, IsMF, IsME, IsSO);
+    CALL IM_spRpt_Virtual(SessionID, Date2, BranchID, iData, StoreID, ItemGrpID, ItemID, IsPO, IsMF, IsME, IsSO);
     DROP TEMPORARY TABLE IF EXISTS IM_ttOut;
     CREATE TEMPORARY TABLE IM_ttOut AS SELECT v.* FROM IM_ttVir v
      WHERE v.DQtyUM1 <> 0 OR v.POQtyUM1 <> 0 OR v.MFQtyUM1 <> 0 OR v.MEQtyUM1 <> 0 OR v.SOQtyUM1 <> 0;
@@ -71,13 +71,13 @@ CREATE PROCEDURE IM_rpt20Safety(IN SessionID VARCHAR(50), IN Date2 DATE, IN Bran
     IN ItemGrpID VARCHAR(250), IN ItemID VARCHAR(250), IN iData TINYINT, IN iLimit TINYINT, IN iValue TINYINT, IN iItem TINYINT,
     IN IsPO BOOLEAN, IN IsMF BOOLEAN, IN IsME BOOLEAN, IN IsSO TINYINT, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    CALL IM_spRpt_Virtual(Date2, BranchID, 0, iData, StoreID, ItemGrpID, ItemID, IsPO, IsMF, IsME, IsSO);
+    CALL IM_spRpt_Virtual(SessionID, Date2, BranchID, iData, StoreID, ItemGrpID, ItemID, IsPO, IsMF, IsME, IsSO);
     DROP TEMPORARY TABLE IF EXISTS IM_ttLim;
     CREATE TEMPORARY TABLE IM_ttLim AS
     SELECT IF(IFNULL(iItem, 1) = 2, i.ItemGrpID, i.ItemID) AS LimitID, MAX(i.MinQty) AS MinQty, MAX(i.MaxQty) AS MaxQty,
            MAX(i.MinAmt) AS MinAmt, MAX(i.MaxAmt) AS MaxAmt
       FROM IM_tblSafetyStockItem i JOIN IM_tblSafetyStock s ON s.MRowID = i.MRowID
-     WHERE i.SessionID = '' AND Date2 BETWEEN IFNULL(s.Date1, Date2) AND IFNULL(s.Date2, Date2) AND IM_fnIn(s.StoreID, StoreID)
+     WHERE i.SessionID = '' AND Date2 BETWEEN IFNULL(s.Date1, Date2) AND IFNULL(s.Date2, Date2) AND IM_fnIn(SessionID, 'CLS', s.StoreID, StoreID)
        AND IF(IFNULL(iItem, 1) = 2, i.ItemID = '', i.ItemID <> '')
      GROUP BY IF(IFNULL(iItem, 1) = 2, i.ItemGrpID, i.ItemID);
     DROP TEMPORARY TABLE IF EXISTS IM_ttOut;
@@ -110,7 +110,7 @@ DELIMITER //
 CREATE PROCEDURE IM_rpt24Aged(IN SessionID VARCHAR(50), IN Date2 DATE, IN IvmAcctID VARCHAR(250), IN StoreID VARCHAR(250),
     IN ItemGrpID VARCHAR(250), IN ItemID VARCHAR(250), IN iData TINYINT, IN iDate TINYINT, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    CALL IM_spRpt_Lines(Date2, '', 0, iData, IvmAcctID, StoreID, '', ItemGrpID, ItemID, '', '', '', 1, 1, IFNULL(iDate, 1) >= 3, 0, 0, 0,
+    CALL IM_spRpt_Lines(SessionID, Date2, NULL, iData, IvmAcctID, StoreID, '', ItemGrpID, ItemID, '', '', '', 1, 1, IFNULL(iDate, 1) >= 3, 0, 0, 0,
          IFNULL(iDate, 1) = 3);
     IF IFNULL(iDate, 1) = 4 THEN
         UPDATE IM_ttRpt r JOIN IM_tblEntryItem x ON x.RowID = r.RowID SET r.LotID = x.IdentityID;
@@ -144,7 +144,7 @@ CREATE PROCEDURE IM_rpt25Cycle(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2
     IN StoreID VARCHAR(250), IN ItemGrpID VARCHAR(250), IN ItemID VARCHAR(250), IN iData TINYINT, IN iCycle TINYINT, IN IsBranch BOOLEAN,
     IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    CALL IM_spRpt_Lines(Date2, BranchID, IsBranch, iData, IvmAcctID, StoreID, '', ItemGrpID, ItemID, '', '', '', 0, 0, 0, 0, 0, 0, 0);
+    CALL IM_spRpt_Lines(SessionID, Date2, BranchID, iData, IvmAcctID, StoreID, '', ItemGrpID, ItemID, '', '', '', 0, 0, 0, 0, 0, 0, 0);
     DROP TEMPORARY TABLE IF EXISTS IM_ttOut;
     CREATE TEMPORARY TABLE IM_ttOut AS
     SELECT y.*, IF(y.Cycle = 0, 0, (DATEDIFF(Date2, Date1) + 1) / y.Cycle) AS CycleDays
