@@ -57,25 +57,6 @@ BEGIN
        AND MM_fnRptIn(o.CreatorID, CreatorID, 'ADU');
 END //
 
--- Adds to MM_tmpRptOut one column a day named yyyyMMdd from Date1 - 1 to Date2, as the schedules' DateColAdd lays them out: each the
--- quantity QtyCol of the rows due (DevDate) that day, the first (overdue) that of the rows due before Date1.
-CREATE PROCEDURE MM_spRpt_Days(IN Date1 DATE, IN Date2 DATE, IN QtyCol VARCHAR(64))
-BEGIN
-    DECLARE d DATE DEFAULT Date1 - INTERVAL 1 DAY;
-    SET @MM_cols = '';
-    WHILE d <= Date2 AND DATEDIFF(d, Date1) < 400 DO
-        SET @MM_cols = CONCAT(@MM_cols, ', CAST(IF(DATE(t.DevDate) ', IF(d < Date1, '<', '='), ' ''', GREATEST(d, Date1), ''', t.`', QtyCol,
-            '`, 0) AS DECIMAL(18,4)) AS `', DATE_FORMAT(d, '%Y%m%d'), '`');
-        SET d = d + INTERVAL 1 DAY;
-    END WHILE;
-    DROP TEMPORARY TABLE IF EXISTS MM_tmpRptDay;
-    SET @MM_sql = CONCAT('CREATE TEMPORARY TABLE MM_tmpRptDay AS SELECT t.*', @MM_cols, ' FROM MM_tmpRptOut t');
-    PREPARE MM_stmt FROM @MM_sql; EXECUTE MM_stmt; DEALLOCATE PREPARE MM_stmt;
-    DROP TEMPORARY TABLE MM_tmpRptOut;
-    CREATE TEMPORARY TABLE MM_tmpRptOut AS SELECT t.* FROM MM_tmpRptDay t;
-    DROP TEMPORARY TABLE MM_tmpRptDay;
-END //
-
 -- Writes MM_tmpRptOut to z<OutputName>_<Name> and returns it when IsReturn.
 CREATE PROCEDURE MM_spRpt_Out(IN Name VARCHAR(50), IN OutputName VARCHAR(100), IN IsReturn BOOLEAN)
 BEGIN
@@ -195,7 +176,7 @@ BEGIN
 END //
 
 -- MM84: the product lines still to receive at Date2, by their delivery date, with what is still to receive under each day from Date1
--- to Date2 (MM_spRpt_Days).
+-- to Date2 (PM_spReport_Days, the first column the day before Date1 with what is overdue).
 CREATE PROCEDURE MM_rptMOschd(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN SOID VARCHAR(50), IN MPID VARCHAR(50), IN MOID VARCHAR(50),
     IN ObjectID VARCHAR(50), IN StageID VARCHAR(50), IN RItemID VARCHAR(50), IN FItemID VARCHAR(50), IN iTrans TINYINT, IN IsBranch BOOLEAN,
     IN IsReturn BOOLEAN, IN CreatorID VARCHAR(20), IN OutputName VARCHAR(100))
@@ -212,7 +193,7 @@ BEGIN
               FROM MM_tmpRptF f WHERE f.IsScrap = 0) q
      WHERE q.QtyUM1MO > q.QtyUM1MF
      ORDER BY q.DevDate, q.MOID, q.FItemID;
-    CALL MM_spRpt_Days(Date1, Date2, 'QtyUM1RM');
+    CALL PM_spReport_Days('MM_tmpRptOut', 'DevDate', 'QtyUM1RM', Date1 - INTERVAL 1 DAY, Date2);
     CALL MM_spRpt_Out('MM_tmpMOschd2', OutputName, IsReturn);
 END //
 

@@ -117,7 +117,7 @@ BEGIN
 END //
 
 -- MM69: the plan lines by delivery date: planned (RQ), received (BA) and still to make (MP = RQ - BA), that under each day from Date1
--- to Date2 (MM_spRpt_Days); IsBal: those with some left.
+-- to Date2 (PM_spReport_Days, the first column the day before Date1 with what is overdue); IsBal: those with some left.
 CREATE PROCEDURE MM_rptMPschd(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN SOID VARCHAR(50), IN MPID VARCHAR(50),
     IN RItemID VARCHAR(50), IN ItemID VARCHAR(50), IN iMP TINYINT, IN IsBal BOOLEAN, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN,
     IN CreatorID VARCHAR(20), IN OutputName VARCHAR(100))
@@ -132,7 +132,7 @@ BEGIN
      WHERE NOT IFNULL(IsBal, 0) OR q.QtyUM1 > q.QtyMF
      ORDER BY DevDate, q.MPID, q.ItemID;
     DROP TEMPORARY TABLE IF EXISTS MM_tmpRptQ;
-    CALL MM_spRpt_Days(Date1, Date2, 'QtyMPUM1');
+    CALL PM_spReport_Days('MM_tmpRptOut', 'DevDate', 'QtyMPUM1', Date1 - INTERVAL 1 DAY, Date2);
     CALL MM_spRpt_Out('MM_tmpMPschd2', OutputName, IsReturn);
 END //
 
