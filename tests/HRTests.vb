@@ -30,7 +30,7 @@ Public Class HRTests
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each t In {"EmpList", "EmpJob", "EmpContract", "EmpSalary", "EmpBank", "EmpQuit", "EmpAcciHist", "EmpAddr", "EmpAcciInsur", "EmpFamily",
                          "EmpPunish", "EmpUniform", "FoodsEmp", "Maternity"}
-            Exec("DELETE FROM HR_tbl" & t & " WHERE EmpRowID IN ('" & Emp & "', 'THR2')")
+            Exec("DELETE FROM HR_tbl" & t & " WHERE EmpRowID IN ('" & Emp & "', 'THR2', 'THR3')")
         Next
         Exec("DELETE FROM HR_tblEmpSalaryA WHERE RowID = 'THR1P'")
         Exec("DELETE FROM HR_tblMaternityDetail WHERE RowID = 'THR1P'")
@@ -73,6 +73,20 @@ Public Class HRTests
         open()
         timer.Dispose()
         If failed IsNot Nothing Then Throw failed
+    End Sub
+
+    ' Ticks the codes in a picker's list (the dialog T of its button) and saves them, as the user does: the picker then says <Listed>.
+    Public Shared Sub Pick(Of T As Form)(picker As Control, ParamArray codes As String())
+        Dim box = Session.Find(Of DevExpress.XtraEditors.ButtonEdit)(picker, "txtID")
+        OnDialog(Of T)(Sub(f)
+                           Session.Find(Of JS_FindBar)(f, "JS_FindBar1").Find()
+                           Dim list = Session.Find(Of JS_GridView)(f, "dgvList")
+                           For i = 0 To list.RowCount - 1
+                               If codes.Contains(CStr(list.GetRowCellValue(i, "PrintID"))) Then list.CheckSelection.SelectRow(i, True)
+                           Next
+                           Session.Press(f, "btnSave")
+                       End Sub, Sub() box.PerformClick(box.Properties.Buttons(0)))
+        Assert.Equal("<Listed>", box.Text)
     End Sub
 
     Private Shared Sub DoubleClick(view As GridView)
@@ -303,6 +317,22 @@ Public Class HRTests
         Dim view = Session.Find(Of GridView)(screen, "dgvView")
         Dim row = RowOf(view, "JobTitleID", "THRJ")
         Assert.Equal("2 1 1", String.Join(" ", {"iCount", "iMan", "iWoman"}.Select(Function(c) CInt(view.GetRowCellValue(row, c)))))
+    End Sub
+
+    ' HR79 with two of three departments picked counts the employees of those two alone.
+    <Fact>
+    Public Sub HeadCount_CountsThePickedDepartmentsAlone()
+        Employee()
+        Employee2("Female")
+        Exec("INSERT INTO HR_tblEmpList (EmpRowID, EmpID, EmpName, EnterDate) VALUES ('THR3', 'THR3', 'Nhân viên HR 3', '2020-01-01')")
+        Exec("INSERT INTO HR_tblEmpJob (RowID, EmpRowID, BranchID, Date1) VALUES ('THR3', 'THR3', 'CN01', '2020-01-01')")
+        Exec("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, IsDepartment) VALUES ('THRDA', 'Phòng A', 1), ('THRDB', 'Phòng B', 1), ('THRDC', 'Phòng C', 1)")
+        Exec("UPDATE HR_tblEmpJob SET DepartID = ELT(RIGHT(EmpRowID, 1), 'THRDA', 'THRDB', 'THRDC') WHERE EmpRowID IN ('THR1', 'THR2', 'THR3')")
+        Dim screen = Session.Open("HR79")
+        Pick(Of Welvotro.AP.AP_frmPrintList)(Session.Find(Of Control)(screen, "AP_DepartmentList"), "THRDA", "THRDB")
+        Session.Press(screen, "btnGrid")
+        Dim view = Session.Find(Of GridView)(screen, "dgvView")
+        Assert.Equal({"THRDA", "THRDB"}, Enumerable.Range(0, view.RowCount).Select(Function(i) CStr(view.GetRowCellValue(i, "DepartID"))).Where(Function(d) d.StartsWith("THRD")).ToArray())
     End Sub
 
     ' Each report's Print previews its template (ReportID the menu code) over the rows its procedure wrote: the employee's row that the

@@ -145,6 +145,25 @@ Public Class HSTests
         Assert.Equal("HST1=460000", Cells(Session.Find(Of GridView)(report, "dgbGrid"), "SalaryAmt"))
     End Sub
 
+    ' HS98 for two departments picked of three (HSTD, HSTE) pays their employees and leaves HST3's pay, in HSTF, as it was.
+    <Fact>
+    Public Sub MasterCalc_PaysThePickedDepartmentsAlone()
+        Staff()
+        Exec("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, IsDepartment) VALUES ('HSTE', 'Bộ phận E', 1), ('HSTF', 'Bộ phận F', 1)")
+        Exec("INSERT INTO HR_tblEmpList (EmpRowID, EmpID, EmpName, EnterDate) VALUES ('HST3', 'HST3', 'Nhân viên 3', '2025-01-01')")
+        Exec("INSERT INTO HR_tblEmpJob (RowID, EmpRowID, BranchID, DepartID, Date1) VALUES ('HST3', 'HST3', 'CN01', 'HSTF', '2025-01-01')")
+        Exec("INSERT INTO HR_tblEmpSalary (RowID, EmpRowID, Date1, iDayStd, SalaryBasic) VALUES ('HST3', 'HST3', '2025-01-01', 26, 7000000)")
+        Exec("UPDATE HR_tblEmpJob SET DepartID = 'HSTE' WHERE EmpRowID = 'HST2'")
+        Exec("INSERT INTO HS_tblSalary (PeriodID, EmpRowID, SalaryAmt1, RemainAmt) VALUES ('" & JS_PeriodID & "', 'HST3', 1, 1)")
+        Run(Of Welvotro.HS.HS_frmMaster_Calc)("HS98", Sub(f)
+                                                         Session.Enter(f, "chkIsCheck", False)
+                                                         HRTests.Pick(Of Welvotro.AP.AP_frmPrintListed)(Session.Find(Of Control)(f, "AP_Depart"), "HSTD", "HSTE")
+                                                     End Sub)
+        Assert.Equal("10000000 1 1", Amount("HS_tblSalary", "SalaryAmt1", "EmpRowID = 'HST1'") & " " & Amount("HS_tblSalary", "SalaryAmt1", "EmpRowID = 'HST3'") & " " &
+                     Amount("HS_tblSalary", "RemainAmt", "EmpRowID = 'HST3'"))
+        Assert.NotEqual("0", Amount("HS_tblSalary", "SalaryAmt1", "EmpRowID = 'HST2'"))
+    End Sub
+
     ' HS98 with two rate sheets (HTP) of the period for the series, HST1's at 2,300 and HST2's at 1,500: each one's 100 pieces are
     ' paid at his own sheet's rate.
     <Fact>

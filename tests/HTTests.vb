@@ -343,6 +343,25 @@ Public Class HTTests
                       "HT81:EmpID=HTT1,DayLeft=14.0000;EmpID=HTT2,DayLeft=-1.0000"}, seen)
     End Sub
 
+    ' HT61 with two job titles picked of three lists the lines of their employees alone.
+    <Fact>
+    Public Sub TimeSheet_ListsThePickedJobTitlesAlone()
+        Rows()
+        Exec("INSERT INTO HR_tblEmpList (EmpRowID, EmpID, EmpName, EnterDate) VALUES ('HTT3', 'HTT3', 'Nhân viên 3', '2025-01-01')")
+        Exec("INSERT INTO HR_tblEmpJob (RowID, EmpRowID, BranchID, DepartID, Date1) VALUES ('HTT3', 'HTT3', 'CN01', 'HTTD', '2025-01-01')")
+        Exec("INSERT IGNORE INTO CL_tblJobTitle (JobTitleID, JobTitleName1) VALUES ('HTTJ', 'Thợ'), ('HTTK', 'Thợ phụ'), ('HTTL', 'Thủ kho')")
+        Exec("UPDATE HR_tblEmpJob SET JobTitleID = ELT(RIGHT(EmpRowID, 1), 'HTTJ', 'HTTK', 'HTTL') WHERE EmpRowID LIKE 'HTT%'")
+        Dim d1 = "'" & Day1.ToString("yyyy-MM-dd") & "'"
+        Exec("INSERT INTO HT_tblTime (MRowID, MenuID, DepartID, Date1, Date2) VALUES ('HTTR1', 'HTV', 'HTTD', " & d1 & ", " & d1 & ")")
+        Exec("INSERT INTO HT_tblTimeDetail (MRowID, EmpRowID, ShiftID, WorkDate, WorkHour1) VALUES ('HTTR1', 'HTT1', 'HTT8', " & d1 & ", 8), " &
+             "('HTTR1', 'HTT2', 'HTT8', " & d1 & ", 8), ('HTTR1', 'HTT3', 'HTT8', " & d1 & ", 8)")
+        Dim report = Session.Open("HT61")
+        HRTests.Pick(Of Welvotro.AP.AP_frmPrintList)(Session.Find(Of Control)(report, "AP_Jobtitle1"), "HTTJ", "HTTK")
+        Session.Press(report, "btnGrid")
+        Dim grid = Session.Find(Of GridView)(report, "dgbGrid")
+        Assert.Equal({"HTT1", "HTT2"}, Enumerable.Range(0, grid.RowCount).Select(Function(i) CStr(grid.GetRowCellValue(i, "EmpID"))).Where(Function(e) e.StartsWith("HTT")).ToArray())
+    End Sub
+
     ' Each report's Print previews the month's entries through its template (FR_frmMaster), the lines of the test's own staff (HT77's and
     ' HT78's of the series HTTS); HT68 prints its first rule (HT681), HT72 the template picked in its list.
     <Fact>

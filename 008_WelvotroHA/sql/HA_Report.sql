@@ -20,7 +20,7 @@ BEGIN
       FROM HR_tblEmpQuit q
       JOIN HR_tmpEmp e ON e.EmpRowID = q.EmpRowID
      WHERE q.iPause = 0 AND q.Date1 BETWEEN Date1 AND Date2
-       AND e.DepartID3 LIKE HR_fnLike(DepartID) AND e.EmpID LIKE HR_fnLike(EmpID)
+       AND HR_fnEmpIn(SessionID, e.BranchID3, e.DepartID3, e.EmpID, DepartID, EmpID)
      ORDER BY e.DepartID3, e.EmpID;
     DROP TEMPORARY TABLE IF EXISTS HR_tmpEmp;
     CALL HR_spOutput(OutputName, 'HA_rptPaymentD', IsReturn);
@@ -43,7 +43,7 @@ BEGIN
       JOIN HA_tblPayment p ON p.MRowID = d.MRowID
       JOIN HR_tmpEmp e ON e.EmpRowID = d.EmpRowID
      WHERE d.SessionID = '' AND p.PeriodID IN (vPrev, PeriodID)
-       AND e.DepartID3 LIKE HR_fnLike(DepartID) AND e.EmpID LIKE HR_fnLike(EmpID)
+       AND HR_fnEmpIn(SessionID, e.BranchID3, e.DepartID3, e.EmpID, DepartID, EmpID)
      GROUP BY e.BranchID3, e.DepartID3, e.DepartName, e.EmpID, e.EmpName
      ORDER BY e.DepartID3, e.EmpID;
     DROP TEMPORARY TABLE IF EXISTS HR_tmpEmp;
@@ -66,7 +66,7 @@ BEGIN
       FROM HS_tblSalary s
       JOIN HR_tmpEmp e ON e.EmpRowID = s.EmpRowID
      WHERE s.PeriodID = PeriodID AND s.AmountPIT <> 0
-       AND e.DepartID3 LIKE HR_fnLike(DepartID) AND e.EmpID LIKE HR_fnLike(EmpID)
+       AND HR_fnEmpIn(SessionID, e.BranchID3, e.DepartID3, e.EmpID, DepartID, EmpID)
      ORDER BY e.DepartID3, e.EmpID;
     DROP TEMPORARY TABLE IF EXISTS HR_tmpEmp;
     CALL HR_spOutput(OutputName, 'HA_rptPitSheet', IsReturn);
@@ -85,7 +85,7 @@ BEGIN
       JOIN HR_tmpEmp e ON e.EmpID = m.EmpID
       LEFT JOIN HT_tblShiftList s ON s.ShiftID = m.ShiftID
      WHERE m.WorkDate BETWEEN Date1 AND Date2
-       AND e.DepartID3 LIKE HR_fnLike(DepartID) AND e.EmpID LIKE HR_fnLike(EmpID)
+       AND HR_fnEmpIn(SessionID, e.BranchID3, e.DepartID3, e.EmpID, DepartID, EmpID)
      ORDER BY e.DepartID3, e.EmpID, m.ScanTime;
     DROP TEMPORARY TABLE IF EXISTS HR_tmpEmp;
     CALL HR_spOutput(OutputName, 'HA_rptScanSheet', IsReturn);
@@ -106,7 +106,7 @@ BEGIN
       JOIN HR_tmpEmp e ON e.EmpRowID = w.EmpRowID
       LEFT JOIN HT_tblShiftList s ON s.ShiftID = w.ShiftID
      WHERE w.WorkDate BETWEEN Date1 AND Date2
-       AND e.DepartID3 LIKE HR_fnLike(DepartID) AND e.EmpID LIKE HR_fnLike(EmpID)
+       AND HR_fnEmpIn(SessionID, e.BranchID3, e.DepartID3, e.EmpID, DepartID, EmpID)
      ORDER BY e.DepartID3, e.EmpID, w.WorkDate;
     DROP TEMPORARY TABLE IF EXISTS HR_tmpEmp;
     CALL HR_spOutput(OutputName, 'HA_rptTimeDiff', IsReturn);

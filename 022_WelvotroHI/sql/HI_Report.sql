@@ -18,7 +18,7 @@ BEGIN
       FROM HI_tblInsurCalc c
       JOIN HI_tblInsurCalcDetail d ON d.MRowID = c.MRowID AND d.SessionID = ''
       JOIN HR_tmpEmp e ON e.EmpRowID = d.EmpRowID
-     WHERE c.PeriodID = PeriodID AND e.DepartID3 LIKE HR_fnLike(DepartID) AND e.EmpID LIKE HR_fnLike(EmpID)
+     WHERE c.PeriodID = PeriodID AND HR_fnEmpIn(SessionID, e.BranchID3, e.DepartID3, e.EmpID, DepartID, EmpID)
      ORDER BY c.BranchID, e.DepartID3, e.EmpID;
     DROP TEMPORARY TABLE IF EXISTS HR_tmpEmp;
     CALL HR_spOutput(OutputName, 'HI_rptInsurMonthly', IsReturn);
@@ -38,7 +38,7 @@ BEGIN
       FROM HI_tblPITCalc c
       JOIN HI_tblPITCalcDetail d ON d.MRowID = c.MRowID AND d.SessionID = ''
       JOIN HR_tmpEmp e ON e.EmpRowID = d.EmpRowID
-     WHERE c.PeriodID = PeriodID AND e.DepartID3 LIKE HR_fnLike(DepartID) AND e.EmpID LIKE HR_fnLike(EmpID)
+     WHERE c.PeriodID = PeriodID AND HR_fnEmpIn(SessionID, e.BranchID3, e.DepartID3, e.EmpID, DepartID, EmpID)
      ORDER BY c.BranchID, e.DepartID3, e.EmpID;
     DROP TEMPORARY TABLE IF EXISTS HR_tmpEmp;
     CALL HR_spOutput(OutputName, 'HI_rptPitMonthly', IsReturn);
@@ -59,7 +59,7 @@ BEGIN
       JOIN AD_tblPeriodList l ON l.PeriodID = c.PeriodID
       JOIN HI_tblPITCalcDetail d ON d.MRowID = c.MRowID AND d.SessionID = ''
       JOIN HR_tmpEmp e ON e.EmpRowID = d.EmpRowID
-     WHERE YEAR(l.Date2) = CAST(YearID AS UNSIGNED) AND e.DepartID3 LIKE HR_fnLike(DepartID) AND e.EmpID LIKE HR_fnLike(EmpID)
+     WHERE YEAR(l.Date2) = CAST(YearID AS UNSIGNED) AND HR_fnEmpIn(SessionID, e.BranchID3, e.DepartID3, e.EmpID, DepartID, EmpID)
      GROUP BY e.BranchID3, e.DepartID3, e.DepartName, e.EmpID, e.EmpName, e.TaxCode
      ORDER BY e.BranchID3, e.DepartID3, e.EmpID;
     DROP TEMPORARY TABLE IF EXISTS HR_tmpEmp;
@@ -86,7 +86,7 @@ BEGIN
       LEFT JOIN AD_tblPeriodList p1 ON p1.PeriodID = f.PeriodID1
       LEFT JOIN AD_tblPeriodList p2 ON p2.PeriodID = f.PeriodID2
      WHERE f.IsPIT AND YEAR(IFNULL(p1.Date1, '1900-01-01')) <= CAST(YearID AS UNSIGNED) AND YEAR(IFNULL(p2.Date2, '9999-12-31')) >= CAST(YearID AS UNSIGNED)
-       AND e.DepartID3 LIKE HR_fnLike(DepartID) AND e.EmpID LIKE HR_fnLike(EmpID)
+       AND HR_fnEmpIn(SessionID, e.BranchID3, e.DepartID3, e.EmpID, DepartID, EmpID)
      ORDER BY e.BranchID3, e.DepartID3, e.EmpID, f.FullName;
     DROP TEMPORARY TABLE IF EXISTS HR_tmpEmp;
     CALL HR_spOutput(OutputName, 'HI_tmpPitFamily2', IsReturn);

@@ -272,8 +272,9 @@ BEGIN
     DEALLOCATE PREPARE HK_stmt;
 END //
 
--- Reports. The branch and department pickers' choices are not read yet (AP's print-list table is not written); every one counts.
-CREATE PROCEDURE HK_rptRating(IN SessionID VARCHAR(20), IN Periodic VARCHAR(10), IN PeriodID VARCHAR(10), IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
+-- Reports: the rows of the sheets whose branch, department and employee pass the screen's pickers (HR_fnEmpIn under SessionID).
+CREATE PROCEDURE HK_rptRating(IN SessionID VARCHAR(20), IN Periodic VARCHAR(10), IN PeriodID VARCHAR(10), IN IsBranch BOOLEAN, IN IsReturn BOOLEAN,
+    IN OutputName VARCHAR(100), IN DepartID VARCHAR(250), IN EmpID VARCHAR(250))
 BEGIN
     DROP TEMPORARY TABLE IF EXISTS HK_tmpOut;
     CREATE TEMPORARY TABLE HK_tmpOut AS
@@ -284,11 +285,12 @@ BEGIN
       FROM HK_tblRating r JOIN HK_tblRatingDetail d ON d.MRowID = r.MRowID
       LEFT JOIN HR_tblEmpList e ON e.EmpRowID = d.EmpRowID LEFT JOIN CL_tblObjectList o ON o.ObjectID = r.DepartID
      WHERE r.Periodic = IFNULL(Periodic, r.Periodic) AND r.PeriodID = PeriodID
+       AND HR_fnEmpIn(SessionID, r.BranchID, r.DepartID, IFNULL(e.EmpID, ''), DepartID, EmpID)
      ORDER BY r.DepartID, e.EmpID;
     CALL HK_spOutput(OutputName, 'HK_rptRating', IsReturn);
 END //
 
-CREATE PROCEDURE HK_spBonusRows(IN Date1 DATE, IN Date2 DATE, IN OnlyAdv BOOLEAN)
+CREATE PROCEDURE HK_spBonusRows(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN OnlyAdv BOOLEAN, IN DepartID VARCHAR(250))
 BEGIN
     DROP TEMPORARY TABLE IF EXISTS HK_tmpOut;
     CREATE TEMPORARY TABLE HK_tmpOut AS
@@ -299,25 +301,29 @@ BEGIN
       JOIN AD_tblPeriodList p1 ON p1.PeriodID = b.PeriodID1 JOIN AD_tblPeriodList p2 ON p2.PeriodID = b.PeriodID2
       LEFT JOIN HR_tblEmpList e ON e.EmpRowID = d.EmpRowID LEFT JOIN CL_tblObjectList o ON o.ObjectID = b.DepartID
      WHERE p1.Date1 <= Date2 AND p2.Date2 >= Date1 AND (NOT OnlyAdv OR b.IsAdv = 1 OR d.AdvanceBonus <> 0)
+       AND HR_fnEmpIn(SessionID, b.BranchID, b.DepartID, '', DepartID, '')
      ORDER BY b.DepartID, e.EmpID;
 END //
 
-CREATE PROCEDURE HK_rptAdvance(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
+CREATE PROCEDURE HK_rptAdvance(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100),
+    IN DepartID VARCHAR(250))
 BEGIN
-    CALL HK_spBonusRows(Date1, Date2, 1);
+    CALL HK_spBonusRows(SessionID, Date1, Date2, 1, DepartID);
     CALL HK_spOutput(OutputName, 'HK_rptAdvance', IsReturn);
 END //
 
-CREATE PROCEDURE HK_rptBonus(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
+CREATE PROCEDURE HK_rptBonus(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100),
+    IN DepartID VARCHAR(250))
 BEGIN
-    CALL HK_spBonusRows(Date1, Date2, 0);
+    CALL HK_spBonusRows(SessionID, Date1, Date2, 0, DepartID);
     CALL HK_spOutput(OutputName, 'HK_rptBonus', IsReturn);
 END //
 
 -- One row an employee: the bonus moved to salary and to advances over the periods.
-CREATE PROCEDURE HK_rptSalary(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
+CREATE PROCEDURE HK_rptSalary(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100),
+    IN DepartID VARCHAR(250))
 BEGIN
-    CALL HK_spBonusRows(Date1, Date2, 0);
+    CALL HK_spBonusRows(SessionID, Date1, Date2, 0, DepartID);
     CREATE TEMPORARY TABLE HK_tmpSum AS
     SELECT t.BranchID, t.DepartID, t.DepartName, t.EmpID, t.EmpName, SUM(t.BonusAmt) AS BonusAmt, SUM(t.SalaryBonus) AS SalaryBonus,
            SUM(t.AdvanceBonus) AS AdvanceBonus
@@ -329,19 +335,20 @@ BEGIN
 END //
 
 -- Each employee's card: the rating scores and the bonus of every period in the range.
-CREATE PROCEDURE HK_rptCard(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
+CREATE PROCEDURE HK_rptCard(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100),
+    IN DepartID VARCHAR(250), IN EmpID VARCHAR(250))
 BEGIN
     DROP TEMPORARY TABLE IF EXISTS HK_tmpOut;
     CREATE TEMPORARY TABLE HK_tmpOut AS
     SELECT IFNULL(e.EmpID, '') AS EmpID, IFNULL(e.EmpName, '') AS EmpName, r.DepartID, r.PeriodID, 'HKP' AS TransID,
            d.ScoreG1, d.ScoreG2, CAST(0 AS DECIMAL(18,4)) AS BonusAmt, d.Remark
       FROM HK_tblRating r JOIN HK_tblRatingDetail d ON d.MRowID = r.MRowID LEFT JOIN HR_tblEmpList e ON e.EmpRowID = d.EmpRowID
-     WHERE r.Date1 <= Date2 AND r.Date2 >= Date1
+     WHERE r.Date1 <= Date2 AND r.Date2 >= Date1 AND HR_fnEmpIn(SessionID, r.BranchID, r.DepartID, IFNULL(e.EmpID, ''), DepartID, EmpID)
     UNION ALL
     SELECT IFNULL(e.EmpID, ''), IFNULL(e.EmpName, ''), b.DepartID, b.PeriodID2, 'HKB', 0, 0, d.BonusAmt, d.Remark
       FROM HK_tblBonus b JOIN HK_tblBonusDetail d ON d.MRowID = b.MRowID LEFT JOIN HR_tblEmpList e ON e.EmpRowID = d.EmpRowID
       JOIN AD_tblPeriodList p1 ON p1.PeriodID = b.PeriodID1 JOIN AD_tblPeriodList p2 ON p2.PeriodID = b.PeriodID2
-     WHERE p1.Date1 <= Date2 AND p2.Date2 >= Date1;
+     WHERE p1.Date1 <= Date2 AND p2.Date2 >= Date1 AND HR_fnEmpIn(SessionID, b.BranchID, b.DepartID, IFNULL(e.EmpID, ''), DepartID, EmpID);
     CALL HK_spOutput(OutputName, 'HK_rptCard', IsReturn);
 END //
 
@@ -350,14 +357,15 @@ DELIMITER ;
 DELIMITER //
 
 -- The advance of the work-completion bonus (HKZ1): on the advance sheets (IsAdv) whose last period falls in PeriodID1..PeriodID2, each line's
--- bonus is advanced whole. A department of '' or '...' takes all.
+-- bonus is advanced whole. A department of '...' takes all; else the sheets that pass the department and branch pickers (WM_fnIn,
+-- EV_fnBranchPicked under SessionID).
 CREATE PROCEDURE HK_spBonus_Adv(IN SessionID VARCHAR(20), IN DepartID VARCHAR(50), IN PeriodID1 VARCHAR(10), IN PeriodID2 VARCHAR(10),
     IN IsPit BOOLEAN, IN IsOut BOOLEAN, IN CreatorID VARCHAR(20))
 BEGIN
     UPDATE HK_tblBonusDetail d JOIN HK_tblBonus b ON b.MRowID = d.MRowID
        SET d.AdvanceBonus = d.BonusAmt, b.IsPIT = IFNULL(IsPit, b.IsPIT), b.IsOut = IFNULL(IsOut, b.IsOut)
      WHERE b.IsAdv = 1 AND b.PeriodID2 BETWEEN IFNULL(PeriodID1, '') AND IFNULL(PeriodID2, '')
-       AND (IFNULL(DepartID, '') IN ('', '...') OR b.DepartID LIKE DepartID);
+       AND (IFNULL(DepartID, '') = '...' OR WM_fnIn(SessionID, 'ADD', b.DepartID, DepartID)) AND EV_fnBranchPicked(SessionID, b.BranchID);
 END //
 
 -- The bonus moved to salary (HKZ2): on the sheets whose last period falls in PeriodID1..PeriodID2, each line's bonus less what was advanced.
@@ -367,7 +375,7 @@ BEGIN
     UPDATE HK_tblBonusDetail d JOIN HK_tblBonus b ON b.MRowID = d.MRowID
        SET d.SalaryBonus = d.BonusAmt - d.AdvanceBonus, b.IsPIT = IFNULL(IsPit, b.IsPIT), b.IsOut = IFNULL(IsOut, b.IsOut)
      WHERE b.PeriodID2 BETWEEN IFNULL(PeriodID1, '') AND IFNULL(PeriodID2, '')
-       AND (IFNULL(DepartID, '') IN ('', '...') OR b.DepartID LIKE DepartID);
+       AND (IFNULL(DepartID, '') = '...' OR WM_fnIn(SessionID, 'ADD', b.DepartID, DepartID)) AND EV_fnBranchPicked(SessionID, b.BranchID);
 END //
 
 DELIMITER ;

@@ -437,8 +437,8 @@ BEGIN
            d.ScoreG2 = IFNULL((SELECT SUM(x.ScoreR4) FROM HK_tblResult h JOIN HK_tblResultIndex4 x ON x.MRowID = h.MRowID
                                 WHERE h.ClassID <> 'CL1' AND h.ObjectID = r.DepartID AND h.Periodic = r.Periodic AND h.PeriodID = r.PeriodID), 0)
      WHERE r.Periodic = IFNULL(Periodic, r.Periodic) AND r.PeriodID = IFNULL(PeriodID, '')
-       AND (IFNULL(DepartID, '') IN ('', '...') OR r.DepartID LIKE DepartID)
-       AND (IFNULL(EmpID, '') IN ('', '...') OR e.EmpID LIKE EmpID);
+       AND (IFNULL(DepartID, '') = '...' OR WM_fnIn(SessionID, 'ADD', r.DepartID, DepartID))
+       AND (IFNULL(EmpID, '') = '...' OR WM_fnIn(SessionID, 'HRE', IFNULL(e.EmpID, ''), EmpID)) AND EV_fnBranchPicked(SessionID, r.BranchID);
 END //
 
 DELIMITER ;

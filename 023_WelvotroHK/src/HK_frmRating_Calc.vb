@@ -69,6 +69,7 @@ Public Class HK_frmRating_Calc
         ' the procedure directly.
         If Not AP_Branch1.DataSave() Then Exit Sub
         If Not AP_Depart.DataSave() Then Exit Sub
+        If Not AP_EmpList.DataSave() Then Exit Sub
         ' Restart the clock here so the elapsed minutes cover only the procedure call, not the
         ' time spent picking filters. The figure is shown in whole minutes.
         Time1 = Now

@@ -23,6 +23,7 @@ Public Class HK_rptAdvance
             .PeriodID1 = AP_PeriodDate1.PeriodID1
             .PeriodID2 = AP_PeriodDate1.PeriodID2
             .IsBranch = AP_Branch1.IsBranch
+            .DepartID = AP_Depart.Text
             ' Only the grid (2) asks the procedure for rows; print and pivot read its table.
             .IsReturn = (_iReturn = 2)
             .CanPrt = MenuAllow.IsPrt
@@ -61,6 +62,7 @@ Public Class HK_rptAdvance
                 .SqlParaAdd("@IsBranch", ParaFR.IsBranch)
                 .SqlParaAdd("@IsReturn", ParaFR.IsReturn)
                 .SqlParaAdd("@OutputName", JS_Common.JS_OutputName)
+                .SqlParaAdd("@DepartID", ParaFR.DepartID)
                 DataDetail = .ReturnDataTable
             End With
             Return DataDetail IsNot Nothing

@@ -23,6 +23,8 @@ Public Class HK_rptCard
             .PeriodID1 = AP_PeriodDate1.PeriodID1
             .PeriodID2 = AP_PeriodDate1.PeriodID2
             .IsBranch = AP_Branch1.IsBranch
+            .DepartID = AP_Depart.Text
+            .StaffID = AP_EmpList.Text
             ' Only the grid (2) asks the procedure for rows; print and pivot read its table.
             .IsReturn = (_iReturn = 2)
             .CanPrt = MenuAllow.IsPrt
@@ -61,6 +63,8 @@ Public Class HK_rptCard
                 .SqlParaAdd("@IsBranch", ParaFR.IsBranch)
                 .SqlParaAdd("@IsReturn", ParaFR.IsReturn)
                 .SqlParaAdd("@OutputName", JS_Common.JS_OutputName)
+                .SqlParaAdd("@DepartID", ParaFR.DepartID)
+                .SqlParaAdd("@EmpID", ParaFR.StaffID)
                 DataDetail = .ReturnDataTable
             End With
             Return DataDetail IsNot Nothing

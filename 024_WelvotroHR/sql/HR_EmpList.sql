@@ -85,11 +85,12 @@ SELECT e.EmpRowID, e.EmpID, e.EmpName, IFNULL(j.DepartID, '') AS DepartID3,
 
 DELIMITER //
 
--- '' '%' and '<Listed>' (a report filter's "all") match everything.
-CREATE FUNCTION HR_fnLike(v VARCHAR(250)) RETURNS VARCHAR(250) DETERMINISTIC
+-- Whether an employee passes a screen's pickers, as WM_fnIn reads them under SessionID: the branch (ADB rows, EV_fnBranchPicked: with
+-- none every branch is in), the departments (ADD) and the employees (HRE).
+CREATE FUNCTION HR_fnEmpIn(SessionID VARCHAR(50), BranchID3 VARCHAR(10), DepartID3 VARCHAR(50), EmpID3 VARCHAR(50), DepartID VARCHAR(250),
+    EmpID VARCHAR(250)) RETURNS BOOLEAN READS SQL DATA
 BEGIN
-    IF IFNULL(v, '') IN ('', '%', '<Listed>') THEN RETURN '%'; END IF;
-    RETURN v;
+    RETURN EV_fnBranchPicked(SessionID, BranchID3) AND WM_fnIn(SessionID, 'ADD', DepartID3, DepartID) AND WM_fnIn(SessionID, 'HRE', EmpID3, EmpID);
 END //
 
 -- The employees as on a day: the job in force (last Date1 up to the day) and whether a leave for good has begun.

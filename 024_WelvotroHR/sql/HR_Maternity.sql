@@ -130,7 +130,8 @@ BEGIN
       JOIN HR_tblMaternityDetail d ON d.MRowID = m.MRowID
       LEFT JOIN CL_tblMaternity k ON k.MaternityID = d.MaternityID
      WHERE d.AlertDate BETWEEN Date1 AND Date2
-       AND e.DepartID3 LIKE HR_fnLike(DepartID) AND e.JobTitleID3 LIKE HR_fnLike(JobTitleID)
+       AND WM_fnIn(SessionID, 'ADD', e.DepartID3, DepartID) AND WM_fnIn(SessionID, 'CLHJ', e.JobTitleID3, JobTitleID)
+       AND EV_fnBranchPicked(SessionID, e.BranchID3)
      ORDER BY d.AlertDate, e.EmpID;
     DROP TEMPORARY TABLE IF EXISTS HR_tmpEmp;
     CALL HR_spOutput(OutputName, 'HR_tmpMaternity1', IsReturn);

@@ -2,8 +2,8 @@
 
 DELIMITER //
 
--- The employees in force on Date2 that the department and job title filters take, into HR_tmpOut (report columns).
-CREATE PROCEDURE HR_spReport_Emp(IN Date2 DATE, IN DepartID VARCHAR(50), IN JobTitleID VARCHAR(50))
+-- The employees in force on Date2 that the screen's branch, department and job title pickers take, into HR_tmpOut (report columns).
+CREATE PROCEDURE HR_spReport_Emp(IN SessionID VARCHAR(20), IN Date2 DATE, IN DepartID VARCHAR(50), IN JobTitleID VARCHAR(50))
 BEGIN
     CALL HR_spEmpList_OnDate(Date2);
     DROP TEMPORARY TABLE IF EXISTS HR_tmpOut;
@@ -11,7 +11,8 @@ BEGIN
     SELECT e.EmpRowID, e.EmpID, e.EmpName, e.SexID, e.BirthDay, e.EnterDate, e.JoinDate, e.IDCard, e.P_Mobile, e.PermanentAddr,
            e.BranchID3 AS BranchID, e.DepartID3 AS DepartID, e.DepartName, e.JobTitleID3 AS JobTitleID, e.JobTitleName1, e.IsQuited
       FROM HR_tmpEmp e
-     WHERE e.DepartID3 LIKE HR_fnLike(DepartID) AND e.JobTitleID3 LIKE HR_fnLike(JobTitleID);
+     WHERE EV_fnBranchPicked(SessionID, e.BranchID3) AND WM_fnIn(SessionID, 'ADD', e.DepartID3, DepartID)
+       AND WM_fnIn(SessionID, 'CLHJ', e.JobTitleID3, JobTitleID);
     DROP TEMPORARY TABLE IF EXISTS HR_tmpEmp;
 END //
 
@@ -19,7 +20,7 @@ END //
 CREATE PROCEDURE HR_rptEmpActive(IN SessionID VARCHAR(20), IN Date2 DATE, IN DepartID VARCHAR(50), IN JobTitleID VARCHAR(50),
     IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN UserID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
-    CALL HR_spReport_Emp(Date2, DepartID, JobTitleID);
+    CALL HR_spReport_Emp(SessionID, Date2, DepartID, JobTitleID);
     DELETE o FROM HR_tmpOut o WHERE o.IsQuited OR IFNULL(o.EnterDate, Date2) > Date2;
     CALL HR_spOutput(OutputName, 'HR_tmpEmpActive1', IsReturn);
 END //
@@ -28,7 +29,7 @@ END //
 CREATE PROCEDURE HR_rptEmpEnter(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(50), IN JobTitleID VARCHAR(50),
     IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN UserID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
-    CALL HR_spReport_Emp(Date2, DepartID, JobTitleID);
+    CALL HR_spReport_Emp(SessionID, Date2, DepartID, JobTitleID);
     DELETE o FROM HR_tmpOut o WHERE o.EnterDate IS NULL OR o.EnterDate NOT BETWEEN Date1 AND Date2;
     CALL HR_spOutput(OutputName, 'HR_tmpEmpEnter1', IsReturn);
 END //
@@ -39,7 +40,7 @@ CREATE PROCEDURE HR_rptEmpRetire(IN SessionID VARCHAR(20), IN Date2 DATE, IN Dep
 BEGIN
     DECLARE vMan INT DEFAULT 60; DECLARE vWoman INT DEFAULT 55;
     SELECT s.OldMan, s.OldWoman INTO vMan, vWoman FROM HR_tblSetup s LIMIT 1;
-    CALL HR_spReport_Emp(Date2, DepartID, JobTitleID);
+    CALL HR_spReport_Emp(SessionID, Date2, DepartID, JobTitleID);
     DELETE o FROM HR_tmpOut o
      WHERE o.IsQuited OR o.BirthDay IS NULL OR TIMESTAMPDIFF(YEAR, o.BirthDay, Date2) < IF(o.SexID = 'NAM', vMan, vWoman);
     CALL HR_spOutput(OutputName, 'HR_tmpEmpRetire1', IsReturn);
@@ -49,7 +50,7 @@ END //
 CREATE PROCEDURE HR_rptEmpBirthday(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(50), IN JobTitleID VARCHAR(50),
     IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN UserID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
-    CALL HR_spReport_Emp(Date2, DepartID, JobTitleID);
+    CALL HR_spReport_Emp(SessionID, Date2, DepartID, JobTitleID);
     DELETE o FROM HR_tmpOut o
      WHERE o.IsQuited OR o.BirthDay IS NULL
         OR NOT EXISTS (SELECT 1 FROM seq_0_to_366 s WHERE DATE_ADD(Date1, INTERVAL s.seq DAY) <= Date2
@@ -61,7 +62,7 @@ END //
 CREATE PROCEDURE HR_rptEmpPause(IN SessionID VARCHAR(20), IN Date2 DATE, IN DepartID VARCHAR(50), IN JobTitleID VARCHAR(50),
     IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN UserID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
-    CALL HR_spReport_Emp(Date2, DepartID, JobTitleID);
+    CALL HR_spReport_Emp(SessionID, Date2, DepartID, JobTitleID);
     DROP TEMPORARY TABLE IF EXISTS HR_tmpEmpOut;
     CREATE TEMPORARY TABLE HR_tmpEmpOut AS
     SELECT o.*, q.QuitID, q.iPause, q.Date1 AS PauseDate1, q.Date2 AS PauseDate2, q.DecisionNo, q.Remark1
@@ -77,13 +78,13 @@ END //
 CREATE PROCEDURE HR_rptEmpQuited(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(50), IN JobTitleID VARCHAR(50),
     IN QuitID VARCHAR(50), IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN UserID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
-    CALL HR_spReport_Emp(Date2, DepartID, JobTitleID);
+    CALL HR_spReport_Emp(SessionID, Date2, DepartID, JobTitleID);
     DROP TEMPORARY TABLE IF EXISTS HR_tmpEmpOut;
     CREATE TEMPORARY TABLE HR_tmpEmpOut AS
     SELECT o.*, q.QuitID, IFNULL(l.QuitName1, '') AS QuitName1, q.Date1 AS QuitDate, q.DecisionNo, q.DecisionDate, q.Remark1
       FROM HR_tmpOut o JOIN HR_tblEmpQuit q ON q.EmpRowID = o.EmpRowID
       LEFT JOIN CL_tblQuitList l ON l.QuitID = q.QuitID
-     WHERE q.iPause = 0 AND q.Date1 BETWEEN Date1 AND Date2 AND q.QuitID LIKE HR_fnLike(QuitID);
+     WHERE q.iPause = 0 AND q.Date1 BETWEEN Date1 AND Date2 AND WM_fnIn(SessionID, 'CLHQ', q.QuitID, QuitID);
     DROP TEMPORARY TABLE HR_tmpOut;
     CREATE TEMPORARY TABLE HR_tmpOut AS SELECT p.* FROM HR_tmpEmpOut p;
     DROP TEMPORARY TABLE HR_tmpEmpOut;
@@ -94,7 +95,7 @@ END //
 CREATE PROCEDURE HR_rptEmpCount(IN SessionID VARCHAR(20), IN Date2 DATE, IN DepartID VARCHAR(50), IN JobTitleID VARCHAR(50),
     IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN UserID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
-    CALL HR_spReport_Emp(Date2, DepartID, JobTitleID);
+    CALL HR_spReport_Emp(SessionID, Date2, DepartID, JobTitleID);
     DROP TEMPORARY TABLE IF EXISTS HR_tmpEmpOut;
     CREATE TEMPORARY TABLE HR_tmpEmpOut AS
     SELECT o.BranchID, o.DepartID, o.DepartName, o.JobTitleID, o.JobTitleName1, COUNT(*) AS iCount,
@@ -123,7 +124,8 @@ BEGIN
                                              ORDER BY p2.Date1 DESC LIMIT 1)
       LEFT JOIN CL_tblObjectList o ON o.ObjectID = j.DepartID
       LEFT JOIN CL_tblJobTitle t ON t.JobTitleID = j.JobTitleID
-     WHERE j.Date1 BETWEEN Date1 AND Date2 AND j.DepartID LIKE HR_fnLike(DepartID) AND j.JobTitleID LIKE HR_fnLike(JobTitleID)
+     WHERE j.Date1 BETWEEN Date1 AND Date2 AND EV_fnBranchPicked(SessionID, j.BranchID) AND WM_fnIn(SessionID, 'ADD', j.DepartID, DepartID)
+       AND WM_fnIn(SessionID, 'CLHJ', j.JobTitleID, JobTitleID)
      ORDER BY j.Date1, e.EmpID;
     CALL HR_spOutput(OutputName, 'HR_tmpViewChange1', IsReturn);
 END //

@@ -17,7 +17,7 @@ END //
 CREATE PROCEDURE HR_rptEmpAcciHist(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(50), IN JobTitleID VARCHAR(50),
     IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN UserID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
-    CALL HR_spReport_Emp(Date2, DepartID, JobTitleID);
+    CALL HR_spReport_Emp(SessionID, Date2, DepartID, JobTitleID);
     DROP TEMPORARY TABLE IF EXISTS HR_tmpEmpOut;
     CREATE TEMPORARY TABLE HR_tmpEmpOut AS
     SELECT o.EmpID, o.EmpName, o.BranchID, o.DepartID, o.DepartName, o.JobTitleID, o.JobTitleName1, t.AcciType, t.AcciDate, t.ObjectID,
@@ -33,7 +33,7 @@ END //
 CREATE PROCEDURE HR_rptEmpAcciInsur(IN SessionID VARCHAR(20), IN Date2 DATE, IN DepartID VARCHAR(50), IN JobTitleID VARCHAR(50),
     IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN UserID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
-    CALL HR_spReport_Emp(Date2, DepartID, JobTitleID);
+    CALL HR_spReport_Emp(SessionID, Date2, DepartID, JobTitleID);
     DROP TEMPORARY TABLE IF EXISTS HR_tmpEmpOut;
     CREATE TEMPORARY TABLE HR_tmpEmpOut AS
     SELECT o.EmpID, o.EmpName, o.BranchID, o.DepartID, o.DepartName, o.JobTitleID, o.JobTitleName1, t.ObjectID,
@@ -49,7 +49,7 @@ END //
 CREATE PROCEDURE HR_rptEmpAddr(IN SessionID VARCHAR(20), IN Date2 DATE, IN DepartID VARCHAR(50), IN JobTitleID VARCHAR(50),
     IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN UserID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
-    CALL HR_spReport_Emp(Date2, DepartID, JobTitleID);
+    CALL HR_spReport_Emp(SessionID, Date2, DepartID, JobTitleID);
     DROP TEMPORARY TABLE IF EXISTS HR_tmpEmpOut;
     CREATE TEMPORARY TABLE HR_tmpEmpOut AS
     SELECT o.EmpID, o.EmpName, o.BranchID, o.DepartID, o.DepartName, o.JobTitleID, o.JobTitleName1, o.P_Mobile, t.Addr, t.Tel, t.Contact,
@@ -65,7 +65,7 @@ END //
 CREATE PROCEDURE HR_rptEmpAllowance(IN SessionID VARCHAR(20), IN Date2 DATE, IN DepartID VARCHAR(50), IN JobTitleID VARCHAR(50),
     IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN UserID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
-    CALL HR_spReport_Emp(Date2, DepartID, JobTitleID);
+    CALL HR_spReport_Emp(SessionID, Date2, DepartID, JobTitleID);
     DROP TEMPORARY TABLE IF EXISTS HR_tmpEmpOut;
     CREATE TEMPORARY TABLE HR_tmpEmpOut AS
     SELECT o.EmpID, o.EmpName, o.BranchID, o.DepartID, o.DepartName, o.JobTitleID, o.JobTitleName1, s.Date1, a.AllowanceID,
@@ -84,7 +84,7 @@ END //
 CREATE PROCEDURE HR_rptEmpBank(IN SessionID VARCHAR(20), IN Date2 DATE, IN DepartID VARCHAR(50), IN JobTitleID VARCHAR(50),
     IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN UserID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
-    CALL HR_spReport_Emp(Date2, DepartID, JobTitleID);
+    CALL HR_spReport_Emp(SessionID, Date2, DepartID, JobTitleID);
     DROP TEMPORARY TABLE IF EXISTS HR_tmpEmpOut;
     CREATE TEMPORARY TABLE HR_tmpEmpOut AS
     SELECT o.EmpID, o.EmpName, o.BranchID, o.DepartID, o.DepartName, o.JobTitleID, o.JobTitleName1, t.BankObjID, IFNULL(b.ObjectName1, '') AS ObjectName1,
@@ -117,7 +117,7 @@ END //
 CREATE PROCEDURE HR_rptEmpContractCate(IN SessionID VARCHAR(20), IN Date2 DATE, IN DepartID VARCHAR(50), IN JobTitleID VARCHAR(50),
     IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN UserID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
-    CALL HR_spReport_Emp(Date2, DepartID, JobTitleID);
+    CALL HR_spReport_Emp(SessionID, Date2, DepartID, JobTitleID);
     CALL HR_spReport_Contract(Date2);
     CALL HR_spReport_Out(OutputName, 'HR_tmpEmpContractCate1', IsReturn);
 END //
@@ -126,7 +126,7 @@ END //
 CREATE PROCEDURE HR_rptEmpContractDue(IN SessionID VARCHAR(20), IN Date2 DATE, IN DepartID VARCHAR(50), IN JobTitleID VARCHAR(50),
     IN iDueDay INT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN UserID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
-    CALL HR_spReport_Emp(Date2, DepartID, JobTitleID);
+    CALL HR_spReport_Emp(SessionID, Date2, DepartID, JobTitleID);
     CALL HR_spReport_Contract(Date2);
     DELETE o FROM HR_tmpEmpOut o WHERE o.Date2 IS NULL OR o.iDueDay NOT BETWEEN 0 AND IFNULL(iDueDay, 0);
     CALL HR_spReport_Out(OutputName, 'HR_tmpEmpContractDue1', IsReturn);
@@ -136,7 +136,7 @@ END //
 CREATE PROCEDURE HR_rptEmpContractInc(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(50), IN JobTitleID VARCHAR(50),
     IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN UserID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
-    CALL HR_spReport_Emp(Date2, DepartID, JobTitleID);
+    CALL HR_spReport_Emp(SessionID, Date2, DepartID, JobTitleID);
     DROP TEMPORARY TABLE IF EXISTS HR_tmpEmpOut;
     CREATE TEMPORARY TABLE HR_tmpEmpOut AS
     SELECT o.EmpID, o.EmpName, o.BranchID, o.DepartID, o.DepartName, o.JobTitleID, o.JobTitleName1, t.DocumentID, t.DocumentDate, t.ContractID,
@@ -152,7 +152,7 @@ END //
 CREATE PROCEDURE HR_rptEmpFamily(IN SessionID VARCHAR(20), IN Date2 DATE, IN DepartID VARCHAR(50), IN JobTitleID VARCHAR(50),
     IN iAge INT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN UserID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
-    CALL HR_spReport_Emp(Date2, DepartID, JobTitleID);
+    CALL HR_spReport_Emp(SessionID, Date2, DepartID, JobTitleID);
     DROP TEMPORARY TABLE IF EXISTS HR_tmpEmpOut;
     CREATE TEMPORARY TABLE HR_tmpEmpOut AS
     SELECT o.EmpID, o.EmpName, o.BranchID, o.DepartID, o.DepartName, o.JobTitleID, o.JobTitleName1, t.FullName, t.RelativeID, t.Relative,
@@ -182,7 +182,7 @@ END //
 CREATE PROCEDURE HR_rptEmpInsur(IN SessionID VARCHAR(20), IN Date2 DATE, IN DepartID VARCHAR(50), IN JobTitleID VARCHAR(50),
     IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN UserID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
-    CALL HR_spReport_Emp(Date2, DepartID, JobTitleID);
+    CALL HR_spReport_Emp(SessionID, Date2, DepartID, JobTitleID);
     CALL HR_spReport_Salary(Date2);
     DELETE o FROM HR_tmpEmpOut o WHERE NOT o.IsSI;
     CALL HR_spReport_Out(OutputName, 'HR_tmpEmpInsur1', IsReturn);
@@ -192,7 +192,7 @@ END //
 CREATE PROCEDURE HR_rptEmpSalaryDue(IN SessionID VARCHAR(20), IN Date2 DATE, IN DepartID VARCHAR(50), IN JobTitleID VARCHAR(50),
     IN iDueDay INT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN UserID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
-    CALL HR_spReport_Emp(Date2, DepartID, JobTitleID);
+    CALL HR_spReport_Emp(SessionID, Date2, DepartID, JobTitleID);
     CALL HR_spReport_Salary(Date2);
     DELETE o FROM HR_tmpEmpOut o WHERE o.DueDate IS NULL OR o.DueDate > DATE_ADD(Date2, INTERVAL IFNULL(iDueDay, 0) DAY);
     CALL HR_spReport_Out(OutputName, 'HR_tmpEmpSalaryDue1', IsReturn);
@@ -202,7 +202,7 @@ END //
 CREATE PROCEDURE HR_rptEmpSalaryInc(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(50), IN JobTitleID VARCHAR(50),
     IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN UserID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
-    CALL HR_spReport_Emp(Date2, DepartID, JobTitleID);
+    CALL HR_spReport_Emp(SessionID, Date2, DepartID, JobTitleID);
     DROP TEMPORARY TABLE IF EXISTS HR_tmpEmpOut;
     CREATE TEMPORARY TABLE HR_tmpEmpOut AS
     SELECT o.EmpID, o.EmpName, o.BranchID, o.DepartID, o.DepartName, o.JobTitleID, o.JobTitleName1, t.Date1, t.DocumentID,
@@ -220,7 +220,7 @@ END //
 CREATE PROCEDURE HR_rptEmpTrial(IN SessionID VARCHAR(20), IN Date2 DATE, IN DepartID VARCHAR(50), IN JobTitleID VARCHAR(50),
     IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN UserID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
-    CALL HR_spReport_Emp(Date2, DepartID, JobTitleID);
+    CALL HR_spReport_Emp(SessionID, Date2, DepartID, JobTitleID);
     CALL HR_spReport_Salary(Date2);
     DELETE o FROM HR_tmpEmpOut o WHERE NOT o.IsTrial;
     CALL HR_spReport_Out(OutputName, 'HR_tmpEmpTrial1', IsReturn);
@@ -230,7 +230,7 @@ END //
 CREATE PROCEDURE HR_rptEmpTrialDue(IN SessionID VARCHAR(20), IN Date2 DATE, IN DepartID VARCHAR(50), IN JobTitleID VARCHAR(50),
     IN iDueDay INT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN UserID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
-    CALL HR_spReport_Emp(Date2, DepartID, JobTitleID);
+    CALL HR_spReport_Emp(SessionID, Date2, DepartID, JobTitleID);
     CALL HR_spReport_Salary(Date2);
     DELETE o FROM HR_tmpEmpOut o
      WHERE NOT o.IsTrial OR o.DueDate IS NULL OR o.DueDate > DATE_ADD(Date2, INTERVAL IFNULL(iDueDay, 0) DAY);
@@ -241,7 +241,7 @@ END //
 CREATE PROCEDURE HR_rptEmpPunish(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(50), IN JobTitleID VARCHAR(50),
     IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN UserID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
-    CALL HR_spReport_Emp(Date2, DepartID, JobTitleID);
+    CALL HR_spReport_Emp(SessionID, Date2, DepartID, JobTitleID);
     DROP TEMPORARY TABLE IF EXISTS HR_tmpEmpOut;
     CREATE TEMPORARY TABLE HR_tmpEmpOut AS
     SELECT o.EmpID, o.EmpName, o.BranchID, o.DepartID, o.DepartName, o.JobTitleID, o.JobTitleName1, N'Khen thưởng' AS KindName,
@@ -260,7 +260,7 @@ END //
 CREATE PROCEDURE HR_rptEmpSeniority(IN SessionID VARCHAR(20), IN Date2 DATE, IN DepartID VARCHAR(50), IN JobTitleID VARCHAR(50),
     IN iDate INT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN UserID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
-    CALL HR_spReport_Emp(Date2, DepartID, JobTitleID);
+    CALL HR_spReport_Emp(SessionID, Date2, DepartID, JobTitleID);
     DROP TEMPORARY TABLE IF EXISTS HR_tmpEmpOut;
     CREATE TEMPORARY TABLE HR_tmpEmpOut AS
     SELECT o.EmpID, o.EmpName, o.BranchID, o.DepartID, o.DepartName, o.JobTitleID, o.JobTitleName1, o.EnterDate, o.JoinDate,
@@ -276,7 +276,7 @@ END //
 CREATE PROCEDURE HR_rptEmpUniform(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(50), IN JobTitleID VARCHAR(50),
     IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN UserID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
-    CALL HR_spReport_Emp(Date2, DepartID, JobTitleID);
+    CALL HR_spReport_Emp(SessionID, Date2, DepartID, JobTitleID);
     DROP TEMPORARY TABLE IF EXISTS HR_tmpEmpOut;
     CREATE TEMPORARY TABLE HR_tmpEmpOut AS
     SELECT o.EmpID, o.EmpName, o.BranchID, o.DepartID, o.DepartName, o.JobTitleID, o.JobTitleName1, t.DocumentID, t.DocumentDate, t.ItemID,

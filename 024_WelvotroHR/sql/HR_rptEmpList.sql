@@ -16,7 +16,7 @@ BEGIN
             OR (DepartID <> '<Listed>' AND t.DepartID3 LIKE DepartID))
        AND (IFNULL(EmpID, '') IN ('', '%') OR (EmpID = '<Listed>' AND EXISTS (SELECT 1 FROM CZ_tblPrintListed p WHERE p.SessionID = SessionID AND p.ListID = 'HRE' AND p.PrintID = t.EmpID))
             OR (EmpID <> '<Listed>' AND t.EmpID LIKE EmpID))
-       AND t.JobTitleID3 LIKE HR_fnLike(JobTitleID)
+       AND WM_fnIn(SessionID, 'CLHJ', t.JobTitleID3, JobTitleID)
        AND (IFNULL(iQuited, 0) = 1 OR NOT EXISTS (SELECT 1 FROM HR_tblEmpQuit q WHERE q.EmpRowID = t.EmpRowID AND q.iPause = 0 AND q.Date1 < Date1))
      ORDER BY t.EmpID;
     SET @HR_sql = CONCAT('CREATE OR REPLACE TABLE `z', REPLACE(OutputName, '`', ''), '_HR_tmpEmpList` AS SELECT o.* FROM HR_tmpOut o');

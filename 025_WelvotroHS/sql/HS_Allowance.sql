@@ -56,8 +56,8 @@ BEGIN
       JOIN HS_tblAllowanceDetail d ON d.MRowID = a.MRowID AND d.SessionID = ''
       JOIN HR_tmpEmp e ON e.EmpRowID = d.EmpRowID
       LEFT JOIN HR_tblAllowance k ON k.AllowanceID = a.AllowanceID
-     WHERE p.Date2 >= Date1 AND p.Date1 <= Date2 AND a.AllowanceID LIKE HR_fnLike(AllowanceID)
-       AND e.DepartID3 LIKE HR_fnLike(DepartID) AND e.EmpID LIKE HR_fnLike(EmpID)
+     WHERE p.Date2 >= Date1 AND p.Date1 <= Date2 AND WM_fnIn(SessionID, 'HRA', a.AllowanceID, AllowanceID)
+       AND HR_fnEmpIn(SessionID, e.BranchID3, e.DepartID3, e.EmpID, DepartID, EmpID)
      ORDER BY e.DepartID3, e.EmpID, a.AllowanceID;
     DROP TEMPORARY TABLE IF EXISTS HR_tmpEmp;
     CALL HR_spOutput(OutputName, 'HS_tmpAllowanceA2', IsReturn);

@@ -113,10 +113,10 @@ BEGIN
     DEALLOCATE PREPARE HS_stmt;
 END //
 
--- Each employee of the departments (BranchID: one branch, '' all) with his pay of each month of YearID from the salary results: the
--- time pay (IsSalaryS), the product pay (IsSalaryA), the bonus pay (IsSalaryBSC), the allowances (IsAllowance), less the insurance
--- (IsInsur) and the union fee (IsUFee); the average is over the months he was paid; written to HS_tmpBonus.
-CREATE PROCEDURE HS_spBonusYear_Rows(IN BranchID VARCHAR(10), IN DepartID VARCHAR(50), IN YearID VARCHAR(10), IN BonusRate DECIMAL(18,2),
+-- Each employee of the screen's branch and department pickers (under SessionID; '' all) with his pay of each month of YearID from
+-- the salary results: the time pay (IsSalaryS), the product pay (IsSalaryA), the bonus pay (IsSalaryBSC), the allowances (IsAllowance),
+-- less the insurance (IsInsur) and the union fee (IsUFee); the average is over the months he was paid; written to HS_tmpBonus.
+CREATE PROCEDURE HS_spBonusYear_Rows(IN SessionID VARCHAR(20), IN DepartID VARCHAR(50), IN YearID VARCHAR(10), IN BonusRate DECIMAL(18,2),
     IN IsSalaryS BOOLEAN, IN IsSalaryA BOOLEAN, IN IsSalaryTN BOOLEAN, IN IsSalaryBSC BOOLEAN, IN IsAllowance BOOLEAN, IN IsInsur BOOLEAN, IN IsUFee BOOLEAN)
 BEGIN
     CALL HR_spEmpList_OnDate(STR_TO_DATE(CONCAT(YearID, '-12-31'), '%Y-%m-%d'));
@@ -137,7 +137,7 @@ BEGIN
                   FROM HS_tblSalary s) m
           JOIN AD_tblPeriodList p ON p.PeriodID = m.PeriodID AND p.iPeriodic = 1 AND YEAR(p.Date2) = YearID
           JOIN HR_tmpEmp e ON e.EmpRowID = m.EmpRowID
-         WHERE e.BranchID3 LIKE HR_fnLike(BranchID) AND e.DepartID3 LIKE HR_fnLike(DepartID)
+         WHERE HR_fnEmpIn(SessionID, e.BranchID3, e.DepartID3, '', DepartID, '')
          GROUP BY e.BranchID3, e.EmpRowID, e.EmpID, e.EmpName) t;
     ALTER TABLE HS_tmpBonus ADD BonusAmt DECIMAL(18,2) NOT NULL DEFAULT 0;
     UPDATE HS_tmpBonus b SET b.SalaryAVG = ROUND(b.SalaryAVG, 0), b.BonusAmt = ROUND(b.SalaryAVG * IFNULL(BonusRate, 0) / 100, 0);
@@ -154,14 +154,17 @@ BEGIN
     DROP TEMPORARY TABLE IF EXISTS HS_tmpBonus;
 END //
 
--- HS95: a sheet per branch for the year and departments, replacing the sheets an earlier run wrote for them.
+-- HS95: a sheet per branch for the year and the branches and departments picked, replacing the lines an earlier run wrote for their
+-- employees (a sheet left with none goes).
 CREATE PROCEDURE HS_spBonusYear_Calc(IN SessionID VARCHAR(20), IN DepartID VARCHAR(50), IN YearID VARCHAR(10), IN BonusRate DECIMAL(18,2),
     IN IsSalaryS BOOLEAN, IN IsSalaryA BOOLEAN, IN IsSalaryTN BOOLEAN, IN IsSalaryBSC BOOLEAN, IN IsAllowance BOOLEAN, IN IsInsur BOOLEAN,
     IN IsUFee BOOLEAN, IN MenuID VARCHAR(10), IN CreatorID VARCHAR(20))
 BEGIN
-    DELETE d FROM HS_tblBonusYearDetail d JOIN HS_tblBonusYear b ON b.MRowID = d.MRowID WHERE b.YearID = YearID AND b.Memo2 = CONCAT('Calc:', MenuID);
-    DELETE b FROM HS_tblBonusYear b WHERE b.YearID = YearID AND b.Memo2 = CONCAT('Calc:', MenuID);
-    CALL HS_spBonusYear_Rows('', DepartID, YearID, BonusRate, IsSalaryS, IsSalaryA, IsSalaryTN, IsSalaryBSC, IsAllowance, IsInsur, IsUFee);
+    CALL HS_spBonusYear_Rows(SessionID, DepartID, YearID, BonusRate, IsSalaryS, IsSalaryA, IsSalaryTN, IsSalaryBSC, IsAllowance, IsInsur, IsUFee);
+    DELETE d FROM HS_tblBonusYearDetail d JOIN HS_tblBonusYear b ON b.MRowID = d.MRowID WHERE b.YearID = YearID AND b.Memo2 = CONCAT('Calc:', MenuID)
+       AND d.EmpRowID IN (SELECT t.EmpRowID FROM HS_tmpBonus t);
+    DELETE b FROM HS_tblBonusYear b WHERE b.YearID = YearID AND b.Memo2 = CONCAT('Calc:', MenuID)
+       AND NOT EXISTS (SELECT 1 FROM HS_tblBonusYearDetail d WHERE d.MRowID = b.MRowID);
     DROP TEMPORARY TABLE IF EXISTS HS_tmpBonusB;
     CREATE TEMPORARY TABLE HS_tmpBonusB AS SELECT DISTINCT b.BranchID, CAST('' AS CHAR(20)) AS MRowID FROM HS_tmpBonus b;
     UPDATE HS_tmpBonusB x SET x.MRowID = LEFT(REPLACE(UUID(), '-', ''), 20);
@@ -207,7 +210,7 @@ BEGIN
       FROM HS_tblBonusYear b
       JOIN HS_tblBonusYearDetail d ON d.MRowID = b.MRowID AND d.SessionID = ''
       JOIN HR_tmpEmp e ON e.EmpRowID = d.EmpRowID
-     WHERE b.YearID = LEFT(YearID, 4) AND e.DepartID3 LIKE HR_fnLike(DepartID) AND e.EmpID LIKE HR_fnLike(EmpID)
+     WHERE b.YearID = LEFT(YearID, 4) AND HR_fnEmpIn(SessionID, e.BranchID3, e.DepartID3, e.EmpID, DepartID, EmpID)
      ORDER BY e.DepartID3, e.EmpID;
     DROP TEMPORARY TABLE IF EXISTS HR_tmpEmp;
     CALL HR_spOutput(OutputName, 'HS_tmpBonusYear2', IsReturn);

@@ -109,7 +109,7 @@ BEGIN
     SELECT t.* FROM (
         SELECT e.EmpRowID, e.EmpID, e.EmpName, 0.00 AS LoanAmt, HS_fnLoanBal(e.EmpRowID, PeriodID) AS PayAmt, PeriodID AS PeriodID1, '' AS Remark
           FROM HR_tmpEmp e
-         WHERE e.BranchID3 = IFNULL(BranchID, '') AND e.DepartID3 LIKE HR_fnLike(DepartID)) t
+         WHERE e.BranchID3 = IFNULL(BranchID, '') AND WM_fnIn('', 'ADD', e.DepartID3, DepartID)) t
      WHERE t.PayAmt > 0
      ORDER BY t.EmpID;
     DROP TEMPORARY TABLE IF EXISTS HR_tmpEmp;
@@ -147,7 +147,7 @@ BEGIN
       JOIN HS_tblLoan l ON l.MRowID = d.MRowID
       JOIN HR_tmpEmp e ON e.EmpRowID = d.EmpRowID
       LEFT JOIN CL_tblSexList x ON x.SexID = e.SexID
-     WHERE d.SessionID = '' AND l.PeriodID <= PeriodID2 AND e.DepartID3 LIKE HR_fnLike(DepartID) AND e.EmpID LIKE HR_fnLike(EmpID)
+     WHERE d.SessionID = '' AND l.PeriodID <= PeriodID2 AND HR_fnEmpIn(SessionID, e.BranchID3, e.DepartID3, e.EmpID, DepartID, EmpID)
      GROUP BY e.BranchID3, e.DepartID3, e.DepartName, e.EmpID, e.EmpName, e.JobTitleName1, x.SexName1
      ORDER BY e.DepartID3, e.EmpID;
     DROP TEMPORARY TABLE IF EXISTS HR_tmpEmp;

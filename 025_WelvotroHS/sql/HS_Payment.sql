@@ -132,7 +132,7 @@ BEGIN
       FROM HR_tmpEmp e
       LEFT JOIN HS_tblSalary s ON s.PeriodID = PeriodID AND s.EmpRowID = e.EmpRowID
       LEFT JOIN CL_tblObjectList o ON o.ObjectID = IFNULL(BankObjID, '')
-     WHERE e.BranchID3 = IFNULL(BranchID, '') AND e.DepartID3 LIKE HR_fnLike(DepartID) AND IFNULL(e.EnterDate, vDate1) <= vDate2
+     WHERE e.BranchID3 = IFNULL(BranchID, '') AND WM_fnIn('', 'ADD', e.DepartID3, DepartID) AND IFNULL(e.EnterDate, vDate1) <= vDate2
        AND NOT EXISTS (SELECT 1 FROM HR_tblEmpQuit q WHERE q.EmpRowID = e.EmpRowID AND q.iPause = 0 AND q.Date1 < vDate1)
      ORDER BY e.EmpID;
     DROP TEMPORARY TABLE IF EXISTS HR_tmpEmp;
@@ -170,7 +170,8 @@ END //
 
 -- HS93 (IsAdvance 1) and HS94: a slip per branch of the employees of the departments picked, with what is due to each (an advance of
 -- AdvPer % of the basic salary earned up to AdvDate, or HR's advance amount, rounded to 10^AdvDec; or the net pay), replacing the
--- slips that an earlier run wrote for the period. IsOS, IsOA, IsOT and IsBSC name the parts of pay that the dialog lets one add.
+-- lines that an earlier run wrote for them in the period (a slip left with none goes). IsOS, IsOA, IsOT and IsBSC name the parts of
+-- pay that the dialog lets one add.
 CREATE PROCEDURE HS_spPayment_Calc(IN SessionID VARCHAR(20), IN DepartID VARCHAR(50), IN PeriodID VARCHAR(10), IN IsOS BOOLEAN, IN IsOA BOOLEAN,
     IN IsOT BOOLEAN, IN IsBSC BOOLEAN, IN AdvDate DATE, IN AdvPer DECIMAL(18,2), IN AdvDec INT, IN IsAdvance BOOLEAN, IN MenuID VARCHAR(10),
     IN UserID VARCHAR(20))
@@ -180,10 +181,12 @@ BEGIN
     DECLARE vDays INT DEFAULT 1;
     SELECT p.Date1, p.Date2 INTO vDate1, vDate2 FROM AD_tblPeriodList p WHERE p.PeriodID = PeriodID;
     SET vDays = DATEDIFF(vDate2, vDate1) + 1;
-    DELETE d FROM HS_tblPaymentDetail d JOIN HS_tblPayment p ON p.MRowID = d.MRowID
-     WHERE p.PeriodID = PeriodID AND p.IsAdvance = IFNULL(IsAdvance, FALSE) AND p.Memo2 = CONCAT('Calc:', MenuID);
-    DELETE p FROM HS_tblPayment p WHERE p.PeriodID = PeriodID AND p.IsAdvance = IFNULL(IsAdvance, FALSE) AND p.Memo2 = CONCAT('Calc:', MenuID);
     CALL HR_spEmpList_OnDate(vDate2);
+    DELETE d FROM HS_tblPaymentDetail d JOIN HS_tblPayment p ON p.MRowID = d.MRowID
+     WHERE p.PeriodID = PeriodID AND p.IsAdvance = IFNULL(IsAdvance, FALSE) AND p.Memo2 = CONCAT('Calc:', MenuID)
+       AND d.EmpRowID IN (SELECT e.EmpRowID FROM HR_tmpEmp e WHERE HR_fnEmpIn(SessionID, e.BranchID3, e.DepartID3, '', DepartID, ''));
+    DELETE p FROM HS_tblPayment p WHERE p.PeriodID = PeriodID AND p.IsAdvance = IFNULL(IsAdvance, FALSE) AND p.Memo2 = CONCAT('Calc:', MenuID)
+       AND NOT EXISTS (SELECT 1 FROM HS_tblPaymentDetail d WHERE d.MRowID = p.MRowID);
     DROP TEMPORARY TABLE IF EXISTS HS_tmpPay;
     CREATE TEMPORARY TABLE HS_tmpPay AS
     SELECT e.BranchID3 AS BranchID, e.EmpRowID, IFNULL(s.WorkDayO, 0) AS WorkDay1, IFNULL(s.WorkDayB, 0) AS WorkDay2,
@@ -197,7 +200,7 @@ BEGIN
       LEFT JOIN HS_tblSalary s ON s.PeriodID = PeriodID AND s.EmpRowID = e.EmpRowID
       LEFT JOIN HR_tblEmpSalary r ON r.RowID = (SELECT r2.RowID FROM HR_tblEmpSalary r2 WHERE r2.EmpRowID = e.EmpRowID AND r2.Date1 <= vDate2
                                                ORDER BY r2.Date1 DESC LIMIT 1)
-     WHERE e.DepartID3 LIKE HR_fnLike(DepartID) AND IFNULL(e.EnterDate, vDate1) <= vDate2 AND e.BranchID3 <> ''
+     WHERE HR_fnEmpIn(SessionID, e.BranchID3, e.DepartID3, '', DepartID, '') AND IFNULL(e.EnterDate, vDate1) <= vDate2 AND e.BranchID3 <> ''
        AND NOT EXISTS (SELECT 1 FROM HR_tblEmpQuit q WHERE q.EmpRowID = e.EmpRowID AND q.iPause = 0 AND q.Date1 < vDate1);
     DROP TEMPORARY TABLE IF EXISTS HR_tmpEmp;
     DELETE t FROM HS_tmpPay t WHERE t.Amount <= 0;

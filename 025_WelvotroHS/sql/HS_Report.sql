@@ -4,8 +4,9 @@
 DELIMITER //
 
 -- The salary results of the periods from PeriodID1 to PeriodID2 with each employee as at the end of PeriodID2 (his department, title,
--- sex and the bank he is paid through), for the reports below: HS_tmpRows.
-CREATE PROCEDURE HS_spSalaryRows(IN PeriodID1 VARCHAR(10), IN PeriodID2 VARCHAR(10), IN DepartID VARCHAR(50), IN EmpID VARCHAR(20))
+-- sex and the bank he is paid through), of the screen's pickers under SessionID, for the reports below: HS_tmpRows.
+CREATE PROCEDURE HS_spSalaryRows(IN SessionID VARCHAR(20), IN PeriodID1 VARCHAR(10), IN PeriodID2 VARCHAR(10), IN DepartID VARCHAR(50),
+    IN EmpID VARCHAR(20))
 BEGIN
     DECLARE vDate2 DATE DEFAULT CURDATE();
     SELECT p.Date2 INTO vDate2 FROM AD_tblPeriodList p WHERE p.PeriodID = PeriodID2;
@@ -21,7 +22,7 @@ BEGIN
       LEFT JOIN HR_tblEmpBank b ON b.RowID = (SELECT b2.RowID FROM HR_tblEmpBank b2 WHERE b2.EmpRowID = e.EmpRowID AND b2.Date1 <= vDate2
                                                 AND IFNULL(b2.Date2, vDate2) >= vDate2 ORDER BY b2.Date1 DESC LIMIT 1)
       LEFT JOIN CL_tblObjectList o ON o.ObjectID = b.BankObjID
-     WHERE s.PeriodID BETWEEN PeriodID1 AND PeriodID2 AND e.DepartID3 LIKE HR_fnLike(DepartID) AND e.EmpID LIKE HR_fnLike(EmpID);
+     WHERE s.PeriodID BETWEEN PeriodID1 AND PeriodID2 AND HR_fnEmpIn(SessionID, e.BranchID3, e.DepartID3, e.EmpID, DepartID, EmpID);
     DROP TEMPORARY TABLE IF EXISTS HR_tmpEmp;
 END //
 
@@ -32,13 +33,34 @@ BEGIN
       FROM AD_tblPeriodList p WHERE p.iPeriodic = 1 AND p.Date2 >= Date1 AND p.Date1 <= Date2;
 END //
 
--- HS33: the time pay of each employee and period between the dates: the rates (basic, insurance, bonus pay), hours at 8 a day, the pay.
+-- Leaves in HS_tmpRows the employees with a time line (HT_tblTimeDetail) on the shift box's shifts and a piece (HT_tmpItemLine) of
+-- the series and item boxes' in the periods PeriodID1..PeriodID2; each box as WM_fnIn reads it under SessionID, an empty one takes all.
+CREATE PROCEDURE HS_spRowsPicked(IN SessionID VARCHAR(20), IN PeriodID1 VARCHAR(10), IN PeriodID2 VARCHAR(10), IN ShiftID VARCHAR(50),
+    IN SeriesID VARCHAR(50), IN ItemID VARCHAR(50))
+BEGIN
+    DECLARE vDate1, vDate2 DATE;
+    SELECT MIN(p.Date1), MAX(p.Date2) INTO vDate1, vDate2 FROM AD_tblPeriodList p WHERE p.PeriodID IN (PeriodID1, PeriodID2);
+    DELETE r FROM HS_tmpRows r
+     WHERE IFNULL(ShiftID, '') NOT IN ('', '%') AND NOT EXISTS (SELECT 1 FROM HT_tblTimeDetail d WHERE d.EmpRowID = r.EmpRowID
+                                                                AND d.WorkDate BETWEEN vDate1 AND vDate2 AND WM_fnIn(SessionID, 'HTS', d.ShiftID, ShiftID));
+    IF IFNULL(SeriesID, '') NOT IN ('', '%') OR IFNULL(ItemID, '') NOT IN ('', '%') THEN
+        CALL HT_spItemLines('', '', '', vDate1, vDate2);
+        DELETE r FROM HS_tmpRows r
+         WHERE NOT EXISTS (SELECT 1 FROM HT_tmpItemLine l WHERE l.EmpRowID = r.EmpRowID AND WM_fnIn(SessionID, 'CLID', l.SeriesID, SeriesID)
+                              AND WM_fnIn(SessionID, 'CLI', l.ItemID, ItemID));
+        DROP TEMPORARY TABLE IF EXISTS HT_tmpItemLine;
+    END IF;
+END //
+
+-- HS33: the time pay of each employee and period between the dates (of those who worked the shifts picked): the rates (basic,
+-- insurance, bonus pay), hours at 8 a day, the pay.
 CREATE PROCEDURE HS_rptSalaryTime(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(50), IN EmpID VARCHAR(20),
     IN ShiftID VARCHAR(20), IN IsAudit BOOLEAN, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN UserID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
     DECLARE vP1, vP2 VARCHAR(10) DEFAULT '';
     CALL HS_spPeriods(Date1, Date2, vP1, vP2);
-    CALL HS_spSalaryRows(vP1, vP2, DepartID, EmpID);
+    CALL HS_spSalaryRows(SessionID, vP1, vP2, DepartID, EmpID);
+    CALL HS_spRowsPicked(SessionID, vP1, vP2, ShiftID, '', '');
     DROP TEMPORARY TABLE IF EXISTS HR_tmpOut;
     CREATE TEMPORARY TABLE HR_tmpOut AS
     SELECT r.BranchID, r.DepartID, r.DepartName, r.EmpID, r.EmpName, r.PeriodID, r.Workdate, r.SalaryBasic AS SalaryM1, r.SalaryInsur AS SalaryM2,
@@ -50,14 +72,15 @@ BEGIN
     CALL HR_spOutput(OutputName, 'HS_tmpSalaryTime2', IsReturn);
 END //
 
--- HS34: the product pay of each employee and period between the dates (those who earned one).
+-- HS34: the product pay of each employee and period between the dates (those who earned one, on the shifts, series and items picked).
 CREATE PROCEDURE HS_rptSalaryItem(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(50), IN EmpID VARCHAR(20),
     IN ShiftID VARCHAR(20), IN SeriesID VARCHAR(50), IN ItemID VARCHAR(50), IN IsAudit BOOLEAN, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN,
     IN UserID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
     DECLARE vP1, vP2 VARCHAR(10) DEFAULT '';
     CALL HS_spPeriods(Date1, Date2, vP1, vP2);
-    CALL HS_spSalaryRows(vP1, vP2, DepartID, EmpID);
+    CALL HS_spSalaryRows(SessionID, vP1, vP2, DepartID, EmpID);
+    CALL HS_spRowsPicked(SessionID, vP1, vP2, ShiftID, SeriesID, ItemID);
     DROP TEMPORARY TABLE IF EXISTS HR_tmpOut;
     CREATE TEMPORARY TABLE HR_tmpOut AS
     SELECT r.BranchID, r.DepartID, r.DepartName, r.EmpID, r.EmpName, r.PeriodID, r.Workdate, '' AS ShiftID, 0.00 AS Factor1, 0.00 AS Factor2,
@@ -75,7 +98,7 @@ CREATE PROCEDURE HS_rptSalaryBoth(IN SessionID VARCHAR(20), IN Date1 DATE, IN Da
 BEGIN
     DECLARE vP1, vP2 VARCHAR(10) DEFAULT '';
     CALL HS_spPeriods(Date1, Date2, vP1, vP2);
-    CALL HS_spSalaryRows(vP1, vP2, DepartID, EmpID);
+    CALL HS_spSalaryRows(SessionID, vP1, vP2, DepartID, EmpID);
     DROP TEMPORARY TABLE IF EXISTS HR_tmpOut;
     CREATE TEMPORARY TABLE HR_tmpOut AS
     SELECT r.BranchID, r.DepartID, r.DepartName, r.EmpID, r.EmpName, r.PeriodID, r.Workdate, r.SalaryAmt1 AS SalaryAmt1S, 0.00 AS SalaryAmt1A,
@@ -105,7 +128,7 @@ BEGIN
       JOIN HS_tblPayment p ON p.MRowID = d.MRowID
       JOIN HR_tmpEmp e ON e.EmpRowID = d.EmpRowID
       LEFT JOIN CL_tblSexList x ON x.SexID = e.SexID
-     WHERE d.SessionID = '' AND p.PeriodID = PeriodID AND e.DepartID3 LIKE HR_fnLike(DepartID) AND e.EmpID LIKE HR_fnLike(EmpID)
+     WHERE d.SessionID = '' AND p.PeriodID = PeriodID AND HR_fnEmpIn(SessionID, e.BranchID3, e.DepartID3, e.EmpID, DepartID, EmpID)
      GROUP BY e.BranchID3, e.DepartID3, e.DepartName, e.EmpID, e.EmpName, x.SexName1, e.JobTitleName1
      ORDER BY e.DepartID3, e.EmpID;
     DROP TEMPORARY TABLE IF EXISTS HR_tmpEmp;
@@ -116,7 +139,7 @@ END //
 CREATE PROCEDURE HS_rptSalaryDebt(IN SessionID VARCHAR(20), IN PeriodID VARCHAR(10), IN DepartID VARCHAR(50), IN EmpID VARCHAR(20), IN IsBranch BOOLEAN,
     IN IsReturn BOOLEAN, IN UserID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
-    CALL HS_spSalaryRows(PeriodID, PeriodID, DepartID, EmpID);
+    CALL HS_spSalaryRows(SessionID, PeriodID, PeriodID, DepartID, EmpID);
     DROP TEMPORARY TABLE IF EXISTS HR_tmpOut;
     CREATE TEMPORARY TABLE HR_tmpOut AS
     SELECT t.*, t.SalaryPay - t.PayAmt AS DebtAmt FROM (
@@ -145,8 +168,8 @@ BEGIN
       JOIN HS_tblAllowanceGift g ON g.MRowID = a.MRowID AND g.SessionID = ''
       JOIN HR_tmpEmp e ON e.EmpRowID = g.EmpRowID
       LEFT JOIN HR_tblAllowance k ON k.AllowanceID = a.AllowanceID
-     WHERE a.PeriodID = PeriodID AND a.AllowanceID LIKE HR_fnLike(AllowanceID) AND e.DepartID3 LIKE HR_fnLike(DepartID)
-       AND e.EmpID LIKE HR_fnLike(EmpID)
+     WHERE a.PeriodID = PeriodID AND WM_fnIn(SessionID, 'HRA', a.AllowanceID, AllowanceID)
+       AND HR_fnEmpIn(SessionID, e.BranchID3, e.DepartID3, e.EmpID, DepartID, EmpID)
      ORDER BY e.DepartID3, e.EmpID;
     DROP TEMPORARY TABLE IF EXISTS HR_tmpEmp;
     CALL HR_spOutput(OutputName, 'HS_tmpAllowanceG2', IsReturn);
@@ -157,7 +180,7 @@ END //
 CREATE PROCEDURE HS_rptAnalysisCost(IN SessionID VARCHAR(20), IN PeriodID1 VARCHAR(10), IN PeriodID2 VARCHAR(10), IN DepartID VARCHAR(50),
     IN EmpID VARCHAR(20), IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN iReport TINYINT, IN UserID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
-    CALL HS_spSalaryRows(PeriodID1, PeriodID2, DepartID, EmpID);
+    CALL HS_spSalaryRows(SessionID, PeriodID1, PeriodID2, DepartID, EmpID);
     DROP TEMPORARY TABLE IF EXISTS HS_tmpCost;
     CREATE TEMPORARY TABLE HS_tmpCost AS
     SELECT r.BranchID, r.DepartID, r.DepartName, IF(iReport = 2, '', r.EmpID) AS EmpID, IF(iReport = 2, '', r.EmpName) AS EmpName,
@@ -183,12 +206,14 @@ BEGIN
     CALL HR_spOutput(OutputName, 'HS_tmpAnalysisCost2', IsReturn);
 END //
 
--- HS88: the product pay of the periods by employee (iReport 1) or department (2): the pay, per head and per hour worked (8 a day).
+-- HS88: the product pay of the periods by employee (iReport 1) or department (2) of those with pieces of the series and items picked:
+-- the pay, per head and per hour worked (8 a day).
 CREATE PROCEDURE HS_rptAnalysisItem(IN SessionID VARCHAR(20), IN PeriodID1 VARCHAR(10), IN PeriodID2 VARCHAR(10), IN DepartID VARCHAR(50),
     IN EmpID VARCHAR(20), IN SeriesID VARCHAR(50), IN ItemID VARCHAR(50), IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN iReport TINYINT,
     IN UserID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
-    CALL HS_spSalaryRows(PeriodID1, PeriodID2, DepartID, EmpID);
+    CALL HS_spSalaryRows(SessionID, PeriodID1, PeriodID2, DepartID, EmpID);
+    CALL HS_spRowsPicked(SessionID, PeriodID1, PeriodID2, '', SeriesID, ItemID);
     DROP TEMPORARY TABLE IF EXISTS HR_tmpOut;
     CREATE TEMPORARY TABLE HR_tmpOut AS
     SELECT r.BranchID, r.DepartID, r.DepartName, IF(iReport = 2, '', r.EmpID) AS EmpID, IF(iReport = 2, '', r.EmpName) AS EmpName,
@@ -208,7 +233,7 @@ END //
 CREATE PROCEDURE HS_rptAnalysisSala(IN SessionID VARCHAR(20), IN PeriodID1 VARCHAR(10), IN PeriodID2 VARCHAR(10), IN DepartID VARCHAR(50),
     IN EmpID VARCHAR(20), IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN iReport TINYINT, IN UserID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
-    CALL HS_spSalaryRows(PeriodID1, PeriodID2, DepartID, EmpID);
+    CALL HS_spSalaryRows(SessionID, PeriodID1, PeriodID2, DepartID, EmpID);
     DROP TEMPORARY TABLE IF EXISTS HS_tmpSala;
     CREATE TEMPORARY TABLE HS_tmpSala AS
     SELECT r.BranchID, r.DepartID, r.DepartName, IF(iReport = 2, '', r.EmpID) AS EmpID, IF(iReport = 2, '', r.EmpName) AS EmpName,

@@ -43,7 +43,7 @@ BEGIN
            s.InsurAmt, s.UnionAmt, s.AmountPIT, s.AdvanceAmt, s.RemainAmt
       FROM HS_tblSalary s
       JOIN HR_tmpEmp e ON e.EmpRowID = s.EmpRowID
-     WHERE s.PeriodID = PeriodID AND e.DepartID3 LIKE HR_fnLike(DepartID) AND e.EmpID LIKE HR_fnLike(EmpID)
+     WHERE s.PeriodID = PeriodID AND HR_fnEmpIn(SessionID, e.BranchID3, e.DepartID3, e.EmpID, DepartID, EmpID)
      ORDER BY e.DepartID3, e.EmpID;
     DROP TEMPORARY TABLE IF EXISTS HR_tmpEmp;
     CALL HR_spOutput(OutputName, 'HS_tmpSalarySumM2', IsReturn);
@@ -70,7 +70,7 @@ BEGIN
            SUM(s.AmountPIT) AS AmountPIT, SUM(s.AdvanceAmt) AS AdvanceAmt, SUM(s.RemainAmt) AS RemainAmt
       FROM HS_tblSalary s
       JOIN HR_tmpEmp e ON e.EmpRowID = s.EmpRowID
-     WHERE s.PeriodID BETWEEN PeriodID1 AND PeriodID2 AND e.DepartID3 LIKE HR_fnLike(DepartID) AND e.EmpID LIKE HR_fnLike(EmpID)
+     WHERE s.PeriodID BETWEEN PeriodID1 AND PeriodID2 AND HR_fnEmpIn(SessionID, e.BranchID3, e.DepartID3, e.EmpID, DepartID, EmpID)
      GROUP BY e.BranchID3, e.DepartID3, e.DepartName, e.EmpID, e.EmpName, e.JobTitleName1
      ORDER BY e.DepartID3, e.EmpID;
     DROP TEMPORARY TABLE IF EXISTS HR_tmpEmp;
@@ -104,8 +104,8 @@ BEGIN
       LEFT JOIN HR_tblEmpBank b ON b.RowID = (SELECT b2.RowID FROM HR_tblEmpBank b2 WHERE b2.EmpRowID = e.EmpRowID AND b2.Date1 <= vDate2
                                                 AND IFNULL(b2.Date2, vDate2) >= vDate2 ORDER BY b2.Date1 DESC LIMIT 1)
       LEFT JOIN CL_tblObjectList o ON o.ObjectID = b.BankObjID
-     WHERE s.PeriodID = PeriodID AND e.DepartID3 LIKE HR_fnLike(DepartID) AND e.EmpID LIKE HR_fnLike(EmpID)
-       AND IF(iFilter = 2, b.RowID IS NULL, b.RowID IS NOT NULL AND b.BankObjID LIKE HR_fnLike(BankObjID))
+     WHERE s.PeriodID = PeriodID AND HR_fnEmpIn(SessionID, e.BranchID3, e.DepartID3, e.EmpID, DepartID, EmpID)
+       AND IF(iFilter = 2, b.RowID IS NULL, b.RowID IS NOT NULL AND WM_fnIn(SessionID, 'CLB', b.BankObjID, BankObjID))
      ORDER BY e.DepartID3, e.EmpID;
     DROP TEMPORARY TABLE IF EXISTS HR_tmpEmp;
     CALL HR_spOutput(OutputName, 'HS_tmpPayment2', IsReturn);
@@ -133,7 +133,7 @@ BEGIN
            IFNULL((SELECT MIN(f.MRowID) FROM FR_tblFastReport f WHERE f.ReportID = 'HS36'), '') AS MailRowID
       FROM HS_tblSalary s
       JOIN HR_tmpEmp e ON e.EmpRowID = s.EmpRowID
-     WHERE s.PeriodID = PeriodID AND e.DepartID3 LIKE HR_fnLike(DepartID) AND e.EmpID LIKE HR_fnLike(EmpID)
+     WHERE s.PeriodID = PeriodID AND HR_fnEmpIn(SessionID, e.BranchID3, e.DepartID3, e.EmpID, DepartID, EmpID)
      ORDER BY e.DepartID3, e.EmpID;
     DROP TEMPORARY TABLE IF EXISTS HR_tmpEmp;
     CALL HR_spOutput(OutputName, 'HS_tmpSalaryCard3', IsReturn);
@@ -172,7 +172,8 @@ BEGIN
       FROM HR_tmpEmp e
       JOIN HR_tblEmpSalary r ON r.RowID = (SELECT r2.RowID FROM HR_tblEmpSalary r2 WHERE r2.EmpRowID = e.EmpRowID AND r2.Date1 <= vDate2
                                            ORDER BY r2.Date1 DESC LIMIT 1)
-     WHERE e.BranchID3 LIKE HR_fnLike(BranchID) AND e.DepartID3 LIKE HR_fnLike(DepartID) AND e.EmpID LIKE HR_fnLike(EmpID)
+     WHERE WM_fnIn(SessionID, 'ADB', e.BranchID3, BranchID) AND WM_fnIn(SessionID, 'ADD', e.DepartID3, DepartID)
+       AND WM_fnIn(SessionID, 'HRE', e.EmpID, EmpID)
        AND IFNULL(e.EnterDate, vDate1) <= vDate2
        AND NOT EXISTS (SELECT 1 FROM HR_tblEmpQuit q WHERE q.EmpRowID = e.EmpRowID AND q.iPause = 0 AND q.Date1 <= vDate1);
     DROP TEMPORARY TABLE IF EXISTS HR_tmpEmp;

@@ -106,6 +106,7 @@ Public Class HS_frmMaster_Calc
 
         If Not AP_Branch1.DataSave() Then Exit Sub
         If Not AP_Depart.DataSave() Then Exit Sub
+        If Not AP_EmpList.DataSave() Then Exit Sub
         ' Stops before any calculation when the attendance check lists mismatches. The user must
         ' rerun the attendance update first.
         If Not HT_Check() Then Exit Sub

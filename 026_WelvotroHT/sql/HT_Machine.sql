@@ -76,14 +76,15 @@ BEGIN
     RETURN IFNULL(pValue, '') LIKE pFilter;
 END //
 
--- The staff in a report's or a calculation's scope on Date2 (department and employee filters, leavers before Date1 left out) into HT_tmpEmp.
+-- The staff in a report's or a calculation's scope on Date2 (department and employee filters, the branches picked under SessionID,
+-- leavers before Date1 left out) into HT_tmpEmp.
 CREATE PROCEDURE HT_spEmpScope(IN SessionID VARCHAR(50), IN DepartID VARCHAR(250), IN EmpID VARCHAR(250), IN Date1 DATE, IN Date2 DATE)
 BEGIN
     CALL HR_spEmpList_OnDate(IFNULL(Date2, CURDATE()));
     DROP TEMPORARY TABLE IF EXISTS HT_tmpEmp;
     CREATE TEMPORARY TABLE HT_tmpEmp AS
     SELECT t.* FROM HR_tmpEmp t
-     WHERE HT_fnIn(SessionID, 'ADD', t.DepartID3, DepartID) AND HT_fnIn(SessionID, 'HRE', t.EmpID, EmpID)
+     WHERE HT_fnIn(SessionID, 'ADD', t.DepartID3, DepartID) AND HT_fnIn(SessionID, 'HRE', t.EmpID, EmpID) AND EV_fnBranchPicked(SessionID, t.BranchID3)
        AND NOT EXISTS (SELECT 1 FROM HR_tblEmpQuit q WHERE q.EmpRowID = t.EmpRowID AND q.iPause = 0 AND q.Date1 < Date1);
     DROP TEMPORARY TABLE IF EXISTS HR_tmpEmp;
 END //

@@ -24,7 +24,8 @@ BEGIN
              WHERE d.WorkDate BETWEEN Date1 AND Date2) q;
 END //
 
--- HA51 calls it too, with IsAll for the all-shifts box that HT61 passes as IsAllShift.
+-- HA51 calls it too, with IsAll for the all-shifts box that HT61 passes as IsAllShift: unticked, the lines of unpaid time off (a day-off
+-- sheet's or a leave shift's, iSalary1 0) are left out. IsAbsent adds a row for each employee in scope with no line between the dates.
 CREATE PROCEDURE HT_rptTimeSheet1(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN DepartID VARCHAR(250), IN JobTitleID VARCHAR(250), IN EmpID VARCHAR(250),
     IN IsAudit BOOLEAN, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN IsAllShift BOOLEAN, IN IsAbsent BOOLEAN, IN UserID VARCHAR(20), IN OutputName VARCHAR(100),
     IN IsAll BOOLEAN)
@@ -32,15 +33,16 @@ BEGIN
     CALL HT_spTimeLines(SessionID, DepartID, EmpID, Date1, Date2);
     DROP TEMPORARY TABLE IF EXISTS HT_tmpOut;
     CREATE TEMPORARY TABLE HT_tmpOut AS
-    SELECT l.EmpRowID, l.EmpID, l.EmpName, l.DepartID, l.DepartName, l.WorkDate, l.ShiftID, l.ShiftName1, l.WorkHour1, l.WorkHour2,
+    SELECT t.EmpRowID, t.EmpID, t.EmpName, t.DepartID3 AS DepartID, t.DepartName, l.WorkDate, l.ShiftID, l.ShiftName1, l.WorkHour1, l.WorkHour2,
            l.WorkHourT1 + l.WorkHourT2 AS WorkHourT, l.WorkHourN1 + l.WorkHourN2 AS WorkHourN, l.OffHour1, l.OffHour2,
            IF(l.OffHour1 + l.OffHour2 > 0, 0, l.WorkHour1 - l.WorkHourT1) AS WorkHour1S, l.WorkHourT1 AS WorkHour1T, l.WorkHourN1 AS WorkHour1N1, CAST(0 AS DECIMAL(18,2)) AS WorkHour1N2,
            IF(l.OffHour1 + l.OffHour2 > 0, 0, l.WorkHour2 - l.WorkHourT2) AS WorkHour2S, l.WorkHourT2 AS WorkHour2T, l.WorkHourN2 AS WorkHour2N1, CAST(0 AS DECIMAL(18,2)) AS WorkHour2N2,
            ROUND(IF(l.ShiftHour = 0, 0, l.OffHour1 / l.ShiftHour * l.ShiftWork), 4) AS OffDay1, ROUND(IF(l.ShiftHour = 0, 0, l.OffHour2 / l.ShiftHour * l.ShiftWork), 4) AS OffDay2,
-           l.WorkDayO, l.WorkDayB, IFNULL(x.CodeName1, l.SexID) AS SexName1, l.JobTitleName1, '' AS ObjectName1, l.MenuID, l.MRowID
-      FROM HT_tmpLine l LEFT JOIN AP_tblSystemList x ON x.FilterID = 'SexID' AND x.CodeID = l.SexID
-     WHERE HT_fnIn(SessionID, 'HRJ', l.JobTitleID, JobTitleID)
-     ORDER BY l.EmpID, l.WorkDate, l.ShiftID;
+           l.WorkDayO, l.WorkDayB, IFNULL(x.CodeName1, t.SexID) AS SexName1, t.JobTitleName1, '' AS ObjectName1, l.MenuID, l.MRowID
+      FROM HT_tmpEmp t LEFT JOIN HT_tmpLine l ON l.EmpRowID = t.EmpRowID LEFT JOIN AP_tblSystemList x ON x.FilterID = 'SexID' AND x.CodeID = t.SexID
+     WHERE HT_fnIn(SessionID, 'CLHJ', t.JobTitleID3, JobTitleID) AND (l.EmpRowID IS NOT NULL OR IsAbsent)
+       AND (l.EmpRowID IS NULL OR IsAllShift OR IsAll OR NOT ((l.MenuID = 'HTA' OR l.iShift > 1) AND l.iSalary1 = 0))
+     ORDER BY t.EmpID, l.WorkDate, l.ShiftID;
     SET @HT_sql = CONCAT('CREATE OR REPLACE TABLE `z', REPLACE(OutputName, '`', ''), '_HT_tmpTimeSheet1` AS SELECT t.* FROM HT_tmpOut t');
     PREPARE HT_stmt FROM @HT_sql;
     EXECUTE HT_stmt;
@@ -67,7 +69,7 @@ BEGIN
            ROUND(SUM(IF(l.ShiftHour = 0, 0, l.OffHour1 / l.ShiftHour * l.ShiftWork)), 4) AS OffDay1, ROUND(SUM(IF(l.ShiftHour = 0, 0, l.OffHour2 / l.ShiftHour * l.ShiftWork)), 4) AS OffDay2,
            SUM(l.WorkHour1) AS WorkHour1, SUM(l.WorkHour2) AS WorkHour2, SUM(l.WorkHourT1 + l.WorkHourT2) AS WorkHourT, SUM(l.WorkHourN1 + l.WorkHourN2) AS WorkHourN,
            SUM(l.OffHour1) AS OffHour1, SUM(l.OffHour2) AS OffHour2
-      FROM HT_tmpLine l WHERE HT_fnIn(SessionID, 'HRJ', l.JobTitleID, JobTitleID)
+      FROM HT_tmpLine l WHERE HT_fnIn(SessionID, 'CLHJ', l.JobTitleID, JobTitleID)
      GROUP BY l.EmpRowID, l.EmpID, l.EmpName, l.DepartID, l.DepartName, l.JobTitleName1
      ORDER BY l.EmpID;
     CALL HT_spOutput(OutputName, 'HT_tmpTimeSheet2', IsReturn);

@@ -32,6 +32,7 @@ Public Class HT_frmMasterCalc
 
         If AP_Branch1.DataSave = False Then Return False
         If AP_Depart.DataSave = False Then Return False
+        If AP_EmpList.DataSave = False Then Return False
         Return True
     End Function
 
