@@ -9,10 +9,7 @@ DELIMITER //
 CREATE FUNCTION WM_fnIn(pSessionID VARCHAR(50), pListID VARCHAR(20), pValue VARCHAR(50), pFilter VARCHAR(50)) RETURNS BOOLEAN
     READS SQL DATA
 BEGIN
-    IF pListID = 'ADB' THEN
-        RETURN NOT EXISTS (SELECT 1 FROM CZ_tblPrintListed p WHERE p.SessionID = pSessionID AND p.ListID = 'ADB' AND p.PrintID NOT IN ('', '%', '<Listed>'))
-            OR EXISTS (SELECT 1 FROM CZ_tblPrintListed p WHERE p.SessionID = pSessionID AND p.ListID = 'ADB' AND p.PrintID = pValue);
-    END IF;
+    IF pListID = 'ADB' THEN RETURN CZ_fnBranch(pSessionID, pListID, pValue); END IF;
     IF IFNULL(pFilter, '') IN ('', '%') THEN RETURN TRUE; END IF;
     IF pFilter = '<Listed>' THEN
         RETURN EXISTS (SELECT 1 FROM CZ_tblPrintListed p WHERE p.SessionID = pSessionID AND p.ListID = pListID AND p.PrintID = pValue);

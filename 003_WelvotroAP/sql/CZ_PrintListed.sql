@@ -13,6 +13,17 @@ DELIMITER //
 -- Not ticked, typed BOOLEAN: the screens read IsSelected as a Boolean (an INT 1 under Not stays true).
 CREATE FUNCTION CZ_fnUnselected() RETURNS BOOLEAN DETERMINISTIC RETURN FALSE //
 
+-- Whether a branch passes a branch picker (AP_ucBranch), kept under the report's session and the picker's list (ADB, or IM's
+-- ADB1/ADB2): its text '' or '%' (or nothing kept) takes every branch; a typed code or pattern (* as %), or the codes picked, the
+-- branches like it.
+CREATE FUNCTION CZ_fnBranch(pSessionID VARCHAR(50), pListID VARCHAR(20), pBranchID VARCHAR(10)) RETURNS BOOLEAN READS SQL DATA
+BEGIN
+    RETURN NOT EXISTS (SELECT 1 FROM CZ_tblPrintListed p WHERE p.SessionID = IFNULL(pSessionID, '') AND p.ListID = pListID
+                          AND p.PrintID NOT IN ('', '%', '*', '<Listed>'))
+        OR EXISTS (SELECT 1 FROM CZ_tblPrintListed p WHERE p.SessionID = IFNULL(pSessionID, '') AND p.ListID = pListID
+                      AND IFNULL(pBranchID, '') LIKE REPLACE(p.PrintID, '*', '%'));
+END //
+
 CREATE PROCEDURE CZ_spPrintListed_Find(IN FilterID VARCHAR(20), IN MenuID VARCHAR(10), IN UserID VARCHAR(20), IN `Where` TEXT)
 BEGIN
     DECLARE t VARCHAR(64); DECLARE k VARCHAR(64); DECLARE n VARCHAR(64); DECLARE u VARCHAR(20) DEFAULT ''; DECLARE j VARCHAR(200) DEFAULT '';

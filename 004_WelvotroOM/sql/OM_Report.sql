@@ -50,7 +50,7 @@ BEGIN
              WHERE e.TransID IN ('OF', 'OT') AND f.IsScrap = 0 AND e.DocumentDate BETWEEN Date1 AND Date2) q
       JOIN MM_tblOrder o ON o.MRowID = q.MOMRowID
       LEFT JOIN CL_tblObjectList c ON c.ObjectID = q.ObjectID LEFT JOIN CL_tblItemList t ON t.ItemID = q.FItemID
-     WHERE (NOT EXISTS (SELECT 1 FROM OM_tmpPick k WHERE k.ListID = 'ADB') OR q.BranchID IN (SELECT k.PrintID FROM OM_tmpPick k WHERE k.ListID = 'ADB'))
+     WHERE (CZ_fnBranch(SessionID, 'ADB', q.BranchID))
        AND (IFNULL(ObjectID, '') IN ('', '%') OR q.ObjectID = ObjectID
             OR (ObjectID = '<Listed>' AND q.ObjectID IN (SELECT k.PrintID FROM OM_tmpPick k WHERE k.ListID = 'CLO')))
        AND (IFNULL(MOID, '') IN ('', '%') OR o.OrderID = MOID OR o.MRowID = MOID

@@ -38,7 +38,7 @@ BEGIN
       LEFT JOIN MM_tblOrder o ON o.MRowID = q.MOMRowID
       LEFT JOIN CL_tblObjectList c ON c.ObjectID = q.ObjectID LEFT JOIN CL_tblStoreList s ON s.StoreID = q.StoreID
       LEFT JOIN CL_tblItemList t ON t.ItemID = q.MItemID
-     WHERE (NOT EXISTS (SELECT 1 FROM OM_tmpPick k WHERE k.ListID = 'ADB') OR q.BranchID IN (SELECT k.PrintID FROM OM_tmpPick k WHERE k.ListID = 'ADB'))
+     WHERE (CZ_fnBranch(SessionID, 'ADB', q.BranchID))
        AND (IFNULL(ObjectID, '') IN ('', '%') OR q.ObjectID LIKE ObjectID
             OR (ObjectID = '<Listed>' AND q.ObjectID IN (SELECT k.PrintID FROM OM_tmpPick k WHERE k.ListID = 'CLO')))
        AND (IFNULL(StoreID, '') IN ('', '%') OR q.StoreID LIKE StoreID

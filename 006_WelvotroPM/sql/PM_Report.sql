@@ -15,16 +15,6 @@ BEGIN
     RETURN Value LIKE REPLACE(Filter, '*', '%');
 END //
 
--- Whether a branch passes the branch picker (ADB), which the screens send by SessionID alone: the branches typed or picked, none (or
--- an empty box) every branch.
-CREATE FUNCTION PM_fnBranch(SessionID VARCHAR(50), BranchID VARCHAR(10)) RETURNS BOOLEAN
-    READS SQL DATA
-BEGIN
-    RETURN NOT EXISTS (SELECT 1 FROM CZ_tblPrintListed p WHERE p.SessionID = SessionID AND p.ListID = 'ADB' AND p.PrintID NOT IN ('', '<Listed>'))
-        OR EXISTS (SELECT 1 FROM CZ_tblPrintListed p WHERE p.SessionID = SessionID AND p.ListID = 'ADB'
-                      AND IFNULL(BranchID, '') LIKE REPLACE(p.PrintID, '*', '%'));
-END //
-
 -- Adds to the session table Tbl a column a day from Date1 to Date2, named yyyyMMdd as the screens' day columns
 -- (JS_BandLayout.DateColAdd) read them: each row's AmtCol under its day DateCol, Date1's column also taking the rows dated before it.
 CREATE PROCEDURE PM_spReport_Days(IN Tbl VARCHAR(64), IN DateCol VARCHAR(64), IN AmtCol VARCHAR(64), IN Date1 DATE, IN Date2 DATE)
@@ -46,7 +36,7 @@ BEGIN
 END //
 
 -- PM_tmpLine: the lines of the receipts and returns of TransIDs ('PI', 'PT' or 'PI,PT') dated Date1..Date2 that the filters take;
--- iObject 2 takes domestic vendors' documents only, 3 imports only; the branches picked (ADB, PM_fnBranch).
+-- iObject 2 takes domestic vendors' documents only, 3 imports only; the branches picked (ADB, CZ_fnBranch).
 CREATE PROCEDURE PM_spReport_Lines(IN SessionID VARCHAR(50), IN TransIDs VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN IvmAcctID VARCHAR(250),
     IN ObjectID VARCHAR(250), IN StoreID VARCHAR(250), IN ItemGrpID VARCHAR(250), IN ItemID VARCHAR(250), IN ColorID VARCHAR(250),
     IN SizeID VARCHAR(250), IN iData TINYINT, IN iObject TINYINT, IN IsBranch BOOLEAN, IN CreatorID VARCHAR(250))
@@ -67,7 +57,7 @@ BEGIN
       LEFT JOIN PM_tblOrder p ON p.MRowID = i.POMRowID
      WHERE FIND_IN_SET(e.TransID, TransIDs) AND e.DocumentDate BETWEEN Date1 AND Date2 AND e.iData IN (1, IFNULL(iData, e.iData))
        AND (IFNULL(iObject, 1) NOT IN (2, 3) OR r.IsImport = (iObject = 3))
-       AND PM_fnBranch(SessionID, e.BranchID)
+       AND CZ_fnBranch(SessionID, 'ADB', e.BranchID)
        AND PM_fnPick(SessionID, 'CLA', IvmAcctID, i.IvmAcctID) AND PM_fnPick(SessionID, 'CLO', ObjectID, e.ObjectID)
        AND PM_fnPick(SessionID, 'CLS', StoreID, i.StoreID) AND PM_fnPick(SessionID, 'CLIG', ItemGrpID, IFNULL(c.ItemGrpID, ''))
        AND PM_fnPick(SessionID, 'CLI', ItemID, i.ItemID) AND PM_fnPick(SessionID, 'CLIC', ColorID, i.ColorID)

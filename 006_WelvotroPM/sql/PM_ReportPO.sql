@@ -28,7 +28,7 @@ BEGIN
                   WHERE e.TransID = 'PI' AND i.PODRowID <> '' AND e.DocumentDate <= Date2 GROUP BY i.PODRowID) r ON r.PODRowID = d.RowID
      WHERE CASE IFNULL(iPO, 1) WHEN 2 THEN o.OrderDate BETWEEN Date1 AND Date2 WHEN 3 THEN o.iClosed = 0
                                 ELSE o.OrderDate <= Date2 AND o.iClosed = 0 END
-       AND PM_fnBranch(SessionID, o.BranchID)
+       AND CZ_fnBranch(SessionID, 'ADB', o.BranchID)
        AND (IFNULL(iObject, 1) NOT IN (2, 3) OR IFNULL(b.IsOversea, 0) = (iObject = 3))
        AND PM_fnPick(SessionID, 'SO', SOID, IFNULL(s.OrderID, '')) AND PM_fnPick(SessionID, 'PR', PRID, IFNULL(q.RequestID, ''))
        AND PM_fnPick(SessionID, 'MP', MPID, IFNULL(m.MasterID, '')) AND PM_fnPick(SessionID, 'CLIR', RItemID, IFNULL(si.ItemID, d.ItemID))

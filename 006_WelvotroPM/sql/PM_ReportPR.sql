@@ -20,7 +20,7 @@ BEGIN
       LEFT JOIN (SELECT i.PRDRowID, SUM(i.QtyUM1) AS QtyOrd FROM PM_tblOrderItem i WHERE i.PRDRowID <> '' GROUP BY i.PRDRowID) k ON k.PRDRowID = d.RowID
      WHERE CASE IFNULL(iPR, 1) WHEN 2 THEN q.RequestDate BETWEEN Date1 AND Date2 WHEN 3 THEN q.iClosed = 0
                                 ELSE q.RequestDate <= Date2 AND q.iClosed = 0 END
-       AND PM_fnBranch(SessionID, q.BranchID)
+       AND CZ_fnBranch(SessionID, 'ADB', q.BranchID)
        AND PM_fnPick(SessionID, 'SO', SOID, IFNULL(s.OrderID, '')) AND PM_fnPick(SessionID, 'PR', PRID, q.RequestID)
        AND PM_fnPick(SessionID, 'ADU', CreatorID, q.CreatorID) AND PM_fnPick(SessionID, 'CLI', ItemID, d.ItemID)
        AND PM_fnPick(SessionID, 'CLIC', ColorID, d.ColorID) AND PM_fnPick(SessionID, 'CLIZ', SizeID, d.SizeID)
@@ -45,7 +45,7 @@ BEGIN
       LEFT JOIN SM_tblOrder s ON s.MRowID = r.SOMRowID LEFT JOIN SM_tblOrderItem si ON si.RowID = r.SODRowID
      WHERE CASE IFNULL(iPC, 1) WHEN 2 THEN p.EntryDate BETWEEN Date1 AND Date2 WHEN 3 THEN p.iClosed = 0
                                 ELSE p.EntryDate <= Date2 AND p.iClosed = 0 END
-       AND PM_fnBranch(SessionID, p.BranchID) AND PM_fnPick(SessionID, 'SO', SOID, IFNULL(s.OrderID, ''))
+       AND CZ_fnBranch(SessionID, 'ADB', p.BranchID) AND PM_fnPick(SessionID, 'SO', SOID, IFNULL(s.OrderID, ''))
        AND PM_fnPick(SessionID, 'CLIR', RItemID, IFNULL(si.ItemID, IFNULL(r.ItemID, ''))) AND PM_fnPick(SessionID, 'CLIC', ColorID, IFNULL(r.ColorID, ''))
        AND PM_fnPick(SessionID, 'CLIZ', SizeID, IFNULL(r.SizeID, ''))
        AND PM_fnPick(SessionID, 'PR', PRID, IFNULL(q.RequestID, '')) AND PM_fnPick(SessionID, 'PC', PCID, p.EntryID)
@@ -135,7 +135,7 @@ BEGIN
                             JOIN PM_tblReceiveItem i ON i.RowID = t.PODRowID WHERE e.TransID = 'PT' AND i.PODRowID = d.RowID), 0) AS QtyRet
               FROM PM_tblOrder o JOIN PM_tblOrderItem d ON d.MRowID = o.MRowID
               LEFT JOIN CL_tblObjectList b ON b.ObjectID = o.ObjectID LEFT JOIN CL_tblItemList c ON c.ItemID = d.ItemID
-             WHERE IFNULL(d.DevDate, o.OrderDate) BETWEEN Date1 AND Date2 AND o.IsParent = 0 AND PM_fnBranch(SessionID, o.BranchID)
+             WHERE IFNULL(d.DevDate, o.OrderDate) BETWEEN Date1 AND Date2 AND o.IsParent = 0 AND CZ_fnBranch(SessionID, 'ADB', o.BranchID)
                AND (IFNULL(iObject, 1) NOT IN (2, 3) OR IFNULL(b.IsOversea, 0) = (iObject = 3))
                AND PM_fnPick(SessionID, 'CLO', ObjectID, o.ObjectID) AND PM_fnPick(SessionID, 'CLIG', ItemGrpID, IFNULL(c.ItemGrpID, ''))
                AND PM_fnPick(SessionID, 'CLI', ItemID, d.ItemID)) x

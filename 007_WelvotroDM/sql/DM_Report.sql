@@ -8,11 +8,11 @@
 DELIMITER //
 
 -- Whether a value passes a report picker's filter, as PM_fnPick reads it ('' or '%' all, '<Listed>' the codes picked under SessionID for
--- the list, else LIKE), an account with its sub-accounts; the branch picker (ADB), sent by SessionID alone, as PM_fnBranch reads it.
+-- the list, else LIKE), an account with its sub-accounts; the branch picker (ADB), sent by SessionID alone, as CZ_fnBranch reads it.
 CREATE FUNCTION DM_fnIn(pSessionID VARCHAR(50), pListID VARCHAR(20), pValue VARCHAR(50), pFilter VARCHAR(50)) RETURNS BOOLEAN
     READS SQL DATA
 BEGIN
-    IF pListID = 'ADB' THEN RETURN PM_fnBranch(pSessionID, pValue); END IF;
+    IF pListID = 'ADB' THEN RETURN CZ_fnBranch(pSessionID, 'ADB', pValue); END IF;
     RETURN PM_fnPick(pSessionID, pListID, IF(pListID = 'CLA' AND IFNULL(pFilter, '') NOT IN ('', '%', '<Listed>'), CONCAT(pFilter, '%'), pFilter),
                      IFNULL(pValue, ''));
 END //

@@ -48,7 +48,6 @@ BEGIN
     CALL SM_spPrintKeep(OutputName, 'SM_tmpOrder');
 END //
 
-
 -- The quotations picked under SessionID (CZ_tblSelectedList), one row a line, kept for the quotation templates as SM_tmpQuote.
 CREATE PROCEDURE SM_prtQuote(IN SessionID VARCHAR(20), IN SignID VARCHAR(50), IN OutputName VARCHAR(100))
 BEGIN

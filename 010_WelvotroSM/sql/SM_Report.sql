@@ -7,7 +7,7 @@ DELIMITER //
 
 -- SM_tmpLine: the lines of the notes and returns dated Date1..Date2 that the filters take, at the cost of their stock lines (which the
 -- costing run sets); iObject 2 domestic customers, 3 overseas;
--- IsGift takes the gift lines too; IsDebtObj filters the customer on the note's debtor; the branches picked (ADB, PM_fnBranch).
+-- IsGift takes the gift lines too; IsDebtObj filters the customer on the note's debtor; the branches picked (ADB, CZ_fnBranch).
 CREATE PROCEDURE SM_spReport_Lines(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN ObjectID VARCHAR(250), IN StaffID VARCHAR(250),
     IN DeliverID VARCHAR(250), IN StoreID VARCHAR(250), IN ItemGrpID VARCHAR(250), IN ItemID VARCHAR(250), IN ColorID VARCHAR(250),
     IN SizeID VARCHAR(250), IN iData TINYINT, IN iObject TINYINT, IN IsGift BOOLEAN, IN IsDebtObj BOOLEAN, IN IsBranch BOOLEAN)
@@ -31,7 +31,7 @@ BEGIN
       LEFT JOIN CL_tblObjectList g ON g.ObjectID = h.DeliverID LEFT JOIN CL_tblItemList c ON c.ItemID = i.ItemID
      WHERE e.TransID IN ('SI', 'ST') AND e.DocumentDate BETWEEN Date1 AND Date2 AND i.ItemID <> '' AND e.iData IN (1, IFNULL(iData, e.iData))
        AND (IFNULL(iObject, 1) NOT IN (2, 3) OR IFNULL(o.IsOversea, 0) = (iObject = 3)) AND (IFNULL(IsGift, 0) OR i.IsGift = 0)
-       AND PM_fnBranch(SessionID, e.BranchID)
+       AND CZ_fnBranch(SessionID, 'ADB', e.BranchID)
        AND PM_fnPick(SessionID, 'CLO', ObjectID, IF(IFNULL(IsDebtObj, 0), IFNULL(h.DebtObjID, ''), e.ObjectID))
        AND PM_fnPick(SessionID, 'CLOE', StaffID, IFNULL(h.StaffID, '')) AND PM_fnPick(SessionID, 'CLOE', DeliverID, IFNULL(h.DeliverID, ''))
        AND PM_fnPick(SessionID, 'CLS', StoreID, i.StoreID) AND PM_fnPick(SessionID, 'CLIG', ItemGrpID, IFNULL(c.ItemGrpID, ''))

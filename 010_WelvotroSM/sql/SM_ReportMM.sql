@@ -123,7 +123,7 @@ BEGIN
             UNION ALL
             SELECT p.MRowID, p.CreatorID, 'Approved', 'iApp', p.iApp, p.TaskText, p.CreatedDate FROM AP_tblApprovedLog p WHERE p.TransID = 'SO') g
       JOIN SM_tblOrder r ON r.MRowID = g.MRowID LEFT JOIN CL_tblObjectList o ON o.ObjectID = r.ObjectID
-     WHERE g.CreatedDate BETWEEN Date1 AND Date2 AND (IFNULL(iSO, 1) <> 2 OR r.iClosed = 0) AND PM_fnBranch(SessionID, r.BranchID)
+     WHERE g.CreatedDate BETWEEN Date1 AND Date2 AND (IFNULL(iSO, 1) <> 2 OR r.iClosed = 0) AND CZ_fnBranch(SessionID, 'ADB', r.BranchID)
        AND (IFNULL(iObject, 1) NOT IN (2, 3) OR IFNULL(o.IsOversea, 0) = (iObject = 3))
        AND PM_fnPick(SessionID, 'CLO', ObjectID, r.ObjectID) AND PM_fnPick(SessionID, 'SO', EntrySO, r.OrderID)
        AND (IFNULL(ItemID, '') IN ('', '%') OR EXISTS (SELECT 1 FROM SM_tblOrderItem d WHERE d.MRowID = r.MRowID AND PM_fnPick(SessionID, 'CLI', ItemID, d.ItemID)));

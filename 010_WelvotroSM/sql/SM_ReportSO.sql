@@ -26,7 +26,7 @@ BEGIN
      WHERE d.ItemID <> '' AND CASE IFNULL(iSO, 1) WHEN 0 THEN TRUE WHEN 2 THEN r.OrderDate BETWEEN Date1 AND Date2 WHEN 3 THEN r.iClosed = 0
                                                   ELSE r.OrderDate <= Date2 AND r.iClosed = 0 END
        AND (IFNULL(iObject, 1) NOT IN (2, 3) OR IFNULL(o.IsOversea, 0) = (iObject = 3))
-       AND PM_fnBranch(SessionID, r.BranchID)
+       AND CZ_fnBranch(SessionID, 'ADB', r.BranchID)
        AND PM_fnPick(SessionID, 'SO', SOID, r.OrderID) AND PM_fnPick(SessionID, 'ADU', CreatorID, r.CreatorID)
        AND PM_fnPick(SessionID, 'CLO', ObjectID, r.ObjectID) AND PM_fnPick(SessionID, 'CLOS', StaffID, r.StaffID)
        AND PM_fnPick(SessionID, 'CLS', StoreID, d.StoreID) AND PM_fnPick(SessionID, 'CLIG', ItemGrpID, IFNULL(c.ItemGrpID, ''))
@@ -156,7 +156,7 @@ BEGIN
       FROM SM_tblMaster m JOIN SM_tblMasterItem i ON i.MRowID = m.MRowID LEFT JOIN SM_tblOrder r ON r.MRowID = i.SOMRowID
       LEFT JOIN SM_tblOrderItem d ON d.RowID = i.SODRowID LEFT JOIN CL_tblObjectList o ON o.ObjectID = r.ObjectID
       LEFT JOIN CL_tblItemList c ON c.ItemID = d.ItemID
-     WHERE m.MasterDate BETWEEN Date1 AND Date2 AND (IFNULL(iSM, 1) <> 2 OR m.iClosed = 0) AND PM_fnBranch(SessionID, m.BranchID)
+     WHERE m.MasterDate BETWEEN Date1 AND Date2 AND (IFNULL(iSM, 1) <> 2 OR m.iClosed = 0) AND CZ_fnBranch(SessionID, 'ADB', m.BranchID)
        AND (IFNULL(iObject, 1) NOT IN (2, 3) OR IFNULL(o.IsOversea, 0) = (iObject = 3))
        AND PM_fnPick(SessionID, 'CLO', ObjectID, IFNULL(r.ObjectID, '')) AND PM_fnPick(SessionID, 'SM', SMID, m.MasterID)
        AND PM_fnPick(SessionID, 'SO', SOID, IFNULL(r.OrderID, ''))
@@ -184,7 +184,7 @@ BEGIN
              ON k.SMMRowID = m.MRowID AND k.SODRowID = i.SODRowID
      WHERE CASE IFNULL(iSM, 1) WHEN 2 THEN m.MasterDate BETWEEN Date1 AND Date2 WHEN 3 THEN m.iClosed = 0
                                 ELSE m.MasterDate <= Date2 AND m.iClosed = 0 END
-       AND PM_fnBranch(SessionID, m.BranchID)
+       AND CZ_fnBranch(SessionID, 'ADB', m.BranchID)
        AND PM_fnPick(SessionID, 'SM', SMID, m.MasterID) AND PM_fnPick(SessionID, 'CLIG', ItemGrpID, IFNULL(c.ItemGrpID, ''))
        AND PM_fnPick(SessionID, 'CLI', ItemID, IFNULL(d.ItemID, '')) AND PM_fnPick(SessionID, 'CLIC', ColorID, IFNULL(d.ColorID, ''))
        AND PM_fnPick(SessionID, 'CLIZ', SizeID, IFNULL(d.SizeID, ''))

@@ -210,14 +210,6 @@ BEGIN
     CALL EV_spOutput(OutputName, 'EV_prtInvoice2');
 END //
 
--- The report's branch picker (AP_ucBranch: CZ_tblPrintListed, list ADB, under the report's SessionID): a branch is
--- in when none is picked, when it is picked, or when it is '' (a distribution common to every branch).
-CREATE FUNCTION EV_fnBranchPicked(SessionID VARCHAR(20), BranchID VARCHAR(10)) RETURNS BOOLEAN READS SQL DATA
-BEGIN
-    RETURN BranchID = '' OR NOT EXISTS (SELECT 1 FROM CZ_tblPrintListed p WHERE p.SessionID = SessionID AND p.ListID = 'ADB' AND p.PrintID <> '')
-        OR EXISTS (SELECT 1 FROM CZ_tblPrintListed p WHERE p.SessionID = SessionID AND p.ListID = 'ADB' AND p.PrintID = BranchID);
-END //
-
 -- Use of each distribution: numbers open at the start (B), registered in the period (A), used (issued, deleted
 -- with a replacement, cancelled without one) and open at the end (E). IsBranch groups by branch.
 CREATE PROCEDURE EV_rptInvoiceTrial(IN SessionID VARCHAR(20), IN Date1 DATE, IN Date2 DATE, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN,
@@ -230,7 +222,7 @@ BEGIN
            (SELECT IFNULL(MAX(i.InvNo), 0) FROM EV_tblInvoice i WHERE i.InvID = l.InvID AND i.InvStatus >= 1 AND i.InvDate < Date1) AS LastB,
            (SELECT IFNULL(MAX(i.InvNo), 0) FROM EV_tblInvoice i WHERE i.InvID = l.InvID AND i.InvStatus >= 1 AND i.InvDate <= Date2) AS LastE
       FROM EV_tblInvList l
-     WHERE (l.BegDate IS NULL OR l.BegDate <= Date2) AND EV_fnBranchPicked(SessionID, l.BranchID);
+     WHERE (l.BegDate IS NULL OR l.BegDate <= Date2) AND (l.BranchID = '' OR CZ_fnBranch(SessionID, 'ADB', l.BranchID));
     DROP TEMPORARY TABLE IF EXISTS EV_tmpOut;
     CREATE TEMPORARY TABLE EV_tmpOut AS
     SELECT u.BranchID, u.InvType, u.InvForm, u.InvSeri,
@@ -316,7 +308,7 @@ BEGIN
                          SELECT s.MRowID, s.OrglAmt - s.OrglAmtDis, s.OrglAmtVat FROM SM_tblInvoiceItem s WHERE s.SessionID = '') u
                   GROUP BY u.MRowID) t ON t.MRowID = i.GAMRowID
      WHERE IF(IsDel, i.InvStatus >= 2 AND i.DesDate BETWEEN Date1 AND Date2, i.InvStatus >= 1 AND i.InvDate BETWEEN Date1 AND Date2)
-       AND EV_fnBranchPicked(SessionID, i.BranchID)
+       AND (i.BranchID = '' OR CZ_fnBranch(SessionID, 'ADB', i.BranchID))
      ORDER BY IF(IsBranch, i.BranchID, ''), i.InvForm, i.InvSeri, i.InvNo;
 END //
 

@@ -60,7 +60,7 @@ BEGIN
       LEFT JOIN CL_tblItemList c ON c.ItemID = x.ItemID
      WHERE MZ_fnIn(SessionID, 'CLI', x.ItemID, ItemID) AND MZ_fnIn(SessionID, 'CLIG', IFNULL(c.ItemGrpID, ''), ItemGrpID)
        AND MZ_fnIn(SessionID, 'CLIC', x.ColorID, ColorID) AND MZ_fnIn(SessionID, 'CLIZ', x.SizeID, SizeID)
-       AND EV_fnBranchPicked(SessionID, x.BranchID);
+       AND CZ_fnBranch(SessionID, 'ADB', x.BranchID);
 END //
 
 -- MZ51: each product's cost of the period: unfinished at the start (A), costs of the period by element (B = D - A + C), unfinished
@@ -197,7 +197,7 @@ BEGIN
                     UNION ALL
                     SELECT DISTINCT x.ItemID, x.ColorID, x.SizeID, 0, 0, 0, 0
                       FROM MZ_tblInputUnitItem x JOIN MZ_tblInputUnit h ON h.MRowID = x.MRowID LEFT JOIN CL_tblItemList i ON i.ItemID = x.ItemID
-                     WHERE NOT IFNULL(IsManu, 0) AND h.PeriodID <= PeriodID AND EV_fnBranchPicked(SessionID, h.BranchID)
+                     WHERE NOT IFNULL(IsManu, 0) AND h.PeriodID <= PeriodID AND CZ_fnBranch(SessionID, 'ADB', h.BranchID)
                        AND MZ_fnIn(SessionID, 'CLI', x.ItemID, ItemID) AND MZ_fnIn(SessionID, 'CLIG', IFNULL(i.ItemGrpID, ''), ItemGrpID)
                        AND MZ_fnIn(SessionID, 'CLIC', x.ColorID, ColorID) AND MZ_fnIn(SessionID, 'CLIZ', x.SizeID, SizeID)) e
              GROUP BY e.ItemID, e.ColorID, e.SizeID) g
@@ -255,12 +255,12 @@ BEGIN
      WHERE d.SessionID = '' AND d.JobID <> '' AND LEFT(d.AccountID, 3) IN ('621', '622', '627')
        AND DATE_FORMAT(e.DocumentDate, '%Y/%m') = PeriodID AND e.iData IN (1, IFNULL(iData, 1)) AND e.SysID NOT IN ('SX', 'MZ94')
        AND MZ_fnIn(SessionID, 'CLA', d.AccountID, AccountID) AND MZ_fnIn(SessionID, 'CLJ', d.JobID, JobID)
-       AND EV_fnBranchPicked(SessionID, e.BranchID)
+       AND CZ_fnBranch(SessionID, 'ADB', e.BranchID)
      GROUP BY d.AccountID, d.JobID, d.CostID;
     CREATE TEMPORARY TABLE MZ_tmpR AS
     SELECT r.JobID, r.ItemID, r.ColorID, r.SizeID, SUM(r.QtyUM1) AS QtyUM1, SUM(r.CostAmt1) AS CostAmt1, SUM(r.CostAmt2) AS CostAmt2,
            SUM(r.CostAmt7) AS CostAmt7
-      FROM MZ_tblRealCost r WHERE DATE_FORMAT(r.Date2, '%Y/%m') = PeriodID AND r.iData = vData AND EV_fnBranchPicked(SessionID, r.BranchID)
+      FROM MZ_tblRealCost r WHERE DATE_FORMAT(r.Date2, '%Y/%m') = PeriodID AND r.iData = vData AND CZ_fnBranch(SessionID, 'ADB', r.BranchID)
      GROUP BY r.JobID, r.ItemID, r.ColorID, r.SizeID;
     DROP TEMPORARY TABLE IF EXISTS MZ_tmpOut;
     CREATE TEMPORARY TABLE MZ_tmpOut AS
@@ -301,7 +301,7 @@ BEGIN
      WHERE i.IsInput = IsInput AND i.JobID <> '' AND e.DocumentDate BETWEEN Date1 AND Date2 AND e.iData IN (1, IFNULL(iData, 1))
        AND MZ_fnIn(SessionID, 'CLJ', i.JobID, JobID) AND MZ_fnIn(SessionID, 'CLI', i.ItemID, ItemID)
        AND MZ_fnIn(SessionID, 'CLIG', IFNULL(c.ItemGrpID, ''), ItemGrpID) AND MZ_fnIn(SessionID, 'CLIC', i.ColorID, ColorID)
-       AND MZ_fnIn(SessionID, 'CLIZ', i.SizeID, SizeID) AND EV_fnBranchPicked(SessionID, e.BranchID)
+       AND MZ_fnIn(SessionID, 'CLIZ', i.SizeID, SizeID) AND CZ_fnBranch(SessionID, 'ADB', e.BranchID)
      ORDER BY e.DocumentDate, e.DocumentID, i.ItemID;
 END //
 

@@ -13,15 +13,6 @@ BEGIN
     RETURN WM_fnIn(pSessionID, pListID, pValue, REPLACE(pFilter, '*', '%'));
 END //
 
--- Whether a branch passes a branch picker that its screen sends by the session alone (the codes kept under SessionID and ListID):
--- with none picked or typed every branch is in; a typed code may hold * or %.
-CREATE FUNCTION IM_fnBranch(pSessionID VARCHAR(50), pListID VARCHAR(20), pBranchID VARCHAR(10)) RETURNS BOOLEAN READS SQL DATA
-BEGIN
-    RETURN NOT EXISTS (SELECT 1 FROM CZ_tblPrintListed p WHERE p.SessionID = pSessionID AND p.ListID = pListID AND p.PrintID NOT IN ('', '%', '*'))
-        OR EXISTS (SELECT 1 FROM CZ_tblPrintListed p WHERE p.SessionID = pSessionID AND p.ListID = pListID
-                      AND pBranchID LIKE REPLACE(p.PrintID, '*', '%'));
-END //
-
 -- The stock lines dated up to Date2 that the filters take (each picker's codes kept under SessionID; BranchID NULL: the branch
 -- picker sent by the session alone), with their documents, items and the keys the report groups by (a flag off puts '' in its
 -- key), in IM_ttRpt.
@@ -41,7 +32,7 @@ BEGIN
            IF(IFNULL(IsLot, 0), i.LotID, '') AS LotID, i.QtyUM1, i.QtyUM2, i.QtyUM3, i.CostAmt, i.Remark1
       FROM IM_tblEntryItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID LEFT JOIN CL_tblItemList c ON c.ItemID = i.ItemID
      WHERE e.DocumentDate <= Date2 AND e.iData IN (1, IFNULL(iData, e.iData))
-       AND IF(BranchID IS NULL, IM_fnBranch(SessionID, 'ADB', e.BranchID), IM_fnIn(SessionID, 'ADB', e.BranchID, BranchID))
+       AND IF(BranchID IS NULL, CZ_fnBranch(SessionID, 'ADB', e.BranchID), IM_fnIn(SessionID, 'ADB', e.BranchID, BranchID))
        AND IM_fnIn(SessionID, 'CLA', i.IvmAcctID, IvmAcctID) AND IM_fnIn(SessionID, 'CLS', i.StoreID, StoreID)
        AND IM_fnIn(SessionID, 'CLL', i.LocalID, LocalID) AND IM_fnIn(SessionID, 'CLIG', IFNULL(c.ItemGrpID, ''), ItemGrpID)
        AND IM_fnIn(SessionID, 'CLI', i.ItemID, ItemID) AND IM_fnIn(SessionID, 'CLIA', i.AbcID, AbcID)

@@ -16,7 +16,7 @@ BEGIN
                    IFNULL(v.SizeID, '') AS SizeID, q.IvmAcctID, IF(q.StoreID = '', h.StoreID, q.StoreID) AS StoreID, q.QtyUM1, q.QtyUM2,
                    q.QtyUM3, q.CostAmt
               FROM IM_tblConfirmItem q JOIN IM_tblConfirm h ON h.MRowID = q.MRowID LEFT JOIN IM_tblEntryItem v ON v.RowID = q.IVDRowID
-             WHERE h.TransID IN ('ID', 'IU') AND h.EntryDate <= Date2 AND IM_fnBranch(SessionID, 'ADB', h.BranchID)) y
+             WHERE h.TransID IN ('ID', 'IU') AND h.EntryDate <= Date2 AND CZ_fnBranch(SessionID, 'ADB', h.BranchID)) y
       LEFT JOIN CL_tblItemList c ON c.ItemID = y.ItemID
      WHERE IM_fnIn(SessionID, 'CLA', y.IvmAcctID, IvmAcctID) AND IM_fnIn(SessionID, 'CLS', y.StoreID, StoreID)
        AND IM_fnIn(SessionID, 'CLIG', IFNULL(c.ItemGrpID, ''), ItemGrpID) AND IM_fnIn(SessionID, 'CLI', y.ItemID, ItemID)
@@ -126,7 +126,7 @@ BEGIN
                    i.QtyUM1, IFNULL((SELECT SUM(q.QtyUM1) FROM IM_tblConfirmItem q WHERE q.IVDRowID = i.RowID), 0) AS QtyCf
               FROM IM_tblEntryItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID LEFT JOIN CL_tblObjectList o ON o.ObjectID = e.ObjectID
               LEFT JOIN CL_tblItemList c ON c.ItemID = i.ItemID
-             WHERE e.DocumentDate BETWEEN Date1 AND Date2 AND IM_fnBranch(SessionID, 'ADB', e.BranchID)
+             WHERE e.DocumentDate BETWEEN Date1 AND Date2 AND CZ_fnBranch(SessionID, 'ADB', e.BranchID)
                AND IM_fnIn(SessionID, 'ADT', e.TransID, TransID) AND IM_fnIn(SessionID, 'CLS', i.StoreID, StoreID)
                AND IM_fnIn(SessionID, 'CLIG', IFNULL(c.ItemGrpID, ''), ItemGrpID) AND IM_fnIn(SessionID, 'CLI', i.ItemID, ItemID)
                AND IM_fnIn(SessionID, 'CLIC', i.ColorID, ColorID) AND IM_fnIn(SessionID, 'CLIZ', i.SizeID, SizeID)) x

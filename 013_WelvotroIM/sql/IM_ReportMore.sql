@@ -20,7 +20,7 @@ BEGIN
                               AND g.DocumentDate <= e.DocumentDate), 0) AS QtyBook
               FROM IM_tblRecordItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID LEFT JOIN CL_tblItemList c ON c.ItemID = i.ItemID
              WHERE e.DocumentDate BETWEEN Date1 AND Date2 AND i.ItemID <> '' AND e.iData IN (1, IFNULL(iData, e.iData))
-               AND IM_fnBranch(SessionID, 'ADB', e.BranchID) AND IM_fnIn(SessionID, 'CLA', i.IvmAcctID, IvmAcctID)
+               AND CZ_fnBranch(SessionID, 'ADB', e.BranchID) AND IM_fnIn(SessionID, 'CLA', i.IvmAcctID, IvmAcctID)
                AND IM_fnIn(SessionID, 'CLS', i.StoreID, StoreID) AND IM_fnIn(SessionID, 'CLIG', IFNULL(c.ItemGrpID, ''), ItemGrpID)
                AND IM_fnIn(SessionID, 'CLI', i.ItemID, ItemID)) x
      WHERE NOT IFNULL(IsDiff, 0) OR x.QtyCount <> x.QtyBook;

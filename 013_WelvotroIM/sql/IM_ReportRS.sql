@@ -29,7 +29,7 @@ BEGIN
                             WHERE v.IRSRowID = i.RowID AND g.DocumentDate BETWEEN Date1 AND Date2), 0) AS CQtyUM1
               FROM IM_tblRequireItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID JOIN IM_tblRequire q ON q.MRowID = e.MRowID
               LEFT JOIN CL_tblObjectList o ON o.ObjectID = e.ObjectID LEFT JOIN CL_tblItemList c ON c.ItemID = i.ItemID
-             WHERE e.TransID = TransID AND e.DocumentDate <= Date2 AND IM_fnBranch(SessionID, 'ADB', e.BranchID)
+             WHERE e.TransID = TransID AND e.DocumentDate <= Date2 AND CZ_fnBranch(SessionID, 'ADB', e.BranchID)
                AND IM_fnIn(SessionID, 'ADT', q.TransIV, TransIV) AND IM_fnIn(SessionID, 'CLO', e.ObjectID, ObjectID)
                AND IM_fnIn(SessionID, 'RS', e.DocumentID, RSID)
                AND IM_fnIn(SessionID, 'SO', IFNULL((SELECT s.OrderID FROM SM_tblOrder s WHERE s.MRowID = i.SOMRowID), ''), SOID)
@@ -79,7 +79,7 @@ BEGIN
                               AND g.DocumentDate BETWEEN Date1 AND Date2), 0) AS CQtyUM1
               FROM IM_tblMoveItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID LEFT JOIN CL_tblObjectList o ON o.ObjectID = e.ObjectID
               LEFT JOIN CL_tblItemList c ON c.ItemID = i.ItemID
-             WHERE e.TransID = 'IX' AND e.DocumentDate <= Date2 AND IM_fnBranch(SessionID, 'ADB', e.BranchID)
+             WHERE e.TransID = 'IX' AND e.DocumentDate <= Date2 AND CZ_fnBranch(SessionID, 'ADB', e.BranchID)
                AND IM_fnIn(SessionID, 'CLO', e.ObjectID, ObjectID) AND IM_fnIn(SessionID, 'RS', e.DocumentID, RSID)
                AND IM_fnIn(SessionID, 'CLI', i.ItemID, ItemID) AND IM_fnIn(SessionID, 'CLIC', i.ColorID, ColorID)
                AND IM_fnIn(SessionID, 'CLIZ', i.SizeID, SizeID)
@@ -107,7 +107,7 @@ BEGIN
                    i.StoreID, i.Remark1, i.QtyUM1, IM_fnQtyRS(i.RowID) AS QtyIV
               FROM IM_tblRequireItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID JOIN IM_tblRequire q ON q.MRowID = e.MRowID
               LEFT JOIN CL_tblObjectList o ON o.ObjectID = e.ObjectID LEFT JOIN CL_tblItemList c ON c.ItemID = i.ItemID
-             WHERE e.TransID = TransID AND IFNULL(q.DevDate, e.DocumentDate) BETWEEN Date1 AND Date2 AND IM_fnBranch(SessionID, 'ADB', e.BranchID)
+             WHERE e.TransID = TransID AND IFNULL(q.DevDate, e.DocumentDate) BETWEEN Date1 AND Date2 AND CZ_fnBranch(SessionID, 'ADB', e.BranchID)
                AND IM_fnIn(SessionID, 'ADT', q.TransIV, TransIV) AND IM_fnIn(SessionID, 'CLO', e.ObjectID, ObjectID)
                AND IM_fnIn(SessionID, 'ADU', q.AssignTo, AssignTo) AND IM_fnIn(SessionID, 'CLT', q.DevTruckID, TruckID)
                AND IM_fnIn(SessionID, 'RS', e.DocumentID, EntryID) AND IM_fnIn(SessionID, 'CLS', i.StoreID, StoreID)
@@ -135,8 +135,8 @@ BEGIN
       FROM IM_tblMoveItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID JOIN IM_tblMove m ON m.MRowID = e.MRowID
       LEFT JOIN CL_tblObjectList o1 ON o1.ObjectID = e.ObjectID LEFT JOIN CL_tblObjectList o2 ON o2.ObjectID = m.ObjectID2
       LEFT JOIN CL_tblItemList c ON c.ItemID = i.ItemID
-     WHERE e.DocumentDate BETWEEN Date1 AND Date2 AND e.iData IN (1, IFNULL(iData, e.iData)) AND IM_fnBranch(SessionID, 'ADB1', e.BranchID)
-       AND IM_fnBranch(SessionID, 'ADB2', m.BranchID2) AND IM_fnIn(SessionID, 'CLO1', e.ObjectID, ObjectID1)
+     WHERE e.DocumentDate BETWEEN Date1 AND Date2 AND e.iData IN (1, IFNULL(iData, e.iData)) AND CZ_fnBranch(SessionID, 'ADB1', e.BranchID)
+       AND CZ_fnBranch(SessionID, 'ADB2', m.BranchID2) AND IM_fnIn(SessionID, 'CLO1', e.ObjectID, ObjectID1)
        AND IM_fnIn(SessionID, 'CLO2', m.ObjectID2, ObjectID2) AND IM_fnIn(SessionID, 'CLIG', IFNULL(c.ItemGrpID, ''), ItemGrpID)
        AND IM_fnIn(SessionID, 'CLI', i.ItemID, ItemID) AND i.ItemID <> '';
     CALL IM_spRpt_Keep(OutputName, 'IM_tmp81MoveList');
@@ -162,7 +162,7 @@ BEGIN
               LEFT JOIN CL_tblObjectList o1 ON o1.ObjectID = e.ObjectID LEFT JOIN CL_tblObjectList o2 ON o2.ObjectID = m.ObjectID2
               LEFT JOIN CL_tblItemList c ON c.ItemID = i.ItemID
              WHERE e.TransID = 'IX' AND e.DocumentDate <= Date2 AND e.iData IN (1, IFNULL(iData, e.iData))
-               AND IM_fnBranch(SessionID, 'ADB1', e.BranchID) AND IM_fnBranch(SessionID, 'ADB2', m.BranchID2)
+               AND CZ_fnBranch(SessionID, 'ADB1', e.BranchID) AND CZ_fnBranch(SessionID, 'ADB2', m.BranchID2)
                AND IM_fnIn(SessionID, 'IX', e.DocumentID, IXID) AND IM_fnIn(SessionID, 'CLO1', e.ObjectID, ObjectID1)
                AND IM_fnIn(SessionID, 'CLO2', m.ObjectID2, ObjectID2) AND IM_fnIn(SessionID, 'CLIG', IFNULL(c.ItemGrpID, ''), ItemGrpID)
                AND IM_fnIn(SessionID, 'CLI', i.ItemID, ItemID)
@@ -197,7 +197,7 @@ BEGIN
       FROM IM_tblEntryItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID LEFT JOIN CL_tblItemList c ON c.ItemID = i.ItemID
      WHERE e.DocumentDate BETWEEN Date1 AND Date2 AND e.iData IN (1, IFNULL(iData, e.iData))
        AND e.TransID IN ('IE', 'ME', 'MI', 'OE', 'OI') AND e.SysID = ''
-       AND IM_fnBranch(SessionID, 'ADB', e.BranchID) AND IF(MachineID IS NULL, i.ProjID <> '' OR i.OffAcctID <> '', i.MachineID <> '')
+       AND CZ_fnBranch(SessionID, 'ADB', e.BranchID) AND IF(MachineID IS NULL, i.ProjID <> '' OR i.OffAcctID <> '', i.MachineID <> '')
        AND IM_fnIn(SessionID, 'EEL', i.MachineID, MachineID) AND IM_fnIn(SessionID, 'CLA', i.OffAcctID, OffAcctID)
        AND IM_fnIn(SessionID, 'CLR', i.ProjID, ProjID) AND IM_fnIn(SessionID, 'CLIG', IFNULL(c.ItemGrpID, ''), ItemGrpID)
        AND IM_fnIn(SessionID, 'CLI', i.ItemID, ItemID)

@@ -28,7 +28,7 @@ BEGIN
                                  FROM IM_tblEntryItem i LEFT JOIN IM_tblMove m ON m.MRowID = i.MRowID GROUP BY i.MRowID) q ON q.MRowID = e.MRowID
       LEFT JOIN GA_tblEntryDev v ON v.MRowID = e.MRowID AND v.SessionID = '' LEFT JOIN CL_tblObjectList o ON o.ObjectID = e.ObjectID
       LEFT JOIN IM_tblTransFee f ON f.RowID = e.MRowID
-     WHERE e.DocumentDate BETWEEN Date1 AND Date2 AND IM_fnBranch(SessionID, 'ADB', e.BranchID) AND IM_fnIn(SessionID, 'ADT', e.TransID, TransID)
+     WHERE e.DocumentDate BETWEEN Date1 AND Date2 AND CZ_fnBranch(SessionID, 'ADB', e.BranchID) AND IM_fnIn(SessionID, 'ADT', e.TransID, TransID)
        AND IM_fnIn(SessionID, 'CLO', e.ObjectID, ObjectID) AND IM_fnIn(SessionID, 'CLT', IFNULL(v.DevTruckID, ''), TruckID);
     CALL IM_spRpt_Keep(OutputName, 'IM_tmp88TransFee2');
     SELECT o.* FROM IM_ttOut o ORDER BY o.DocumentDate, o.DocumentID;

@@ -23,9 +23,7 @@ BEGIN
                      JOIN AD_tblPeriodList p1 ON p1.PeriodID = IFNULL(PeriodID1, '')
                      JOIN AD_tblPeriodList p2 ON p2.PeriodID = IF(IFNULL(PeriodID2, '') = '', PeriodID1, PeriodID2)
                     WHERE p.PeriodID = PeriodID AND p.Date1 >= p1.Date1 AND p.Date2 <= p2.Date2)
-       AND (NOT EXISTS (SELECT 1 FROM CZ_tblPrintListed l WHERE l.SessionID = IFNULL(SessionID, '') AND l.ListID = 'ADB' AND l.PrintID NOT IN ('', '<Listed>'))
-            OR EXISTS (SELECT 1 FROM CZ_tblPrintListed l WHERE l.SessionID = IFNULL(SessionID, '') AND l.ListID = 'ADB'
-                          AND BranchID LIKE REPLACE(l.PrintID, '*', '%')));
+       AND CZ_fnBranch(SessionID, 'ADB', BranchID);
 END //
 
 -- Whether Value fits a report's pick box (AP_PrintListed.Text): a pattern with % (empty or % is every code), or <Listed>, the

@@ -18,8 +18,6 @@ BEGIN
     DECLARE vAcct VARCHAR(51) DEFAULT IF(IFNULL(AccountID, '') IN ('', '%'), '%', CONCAT(AccountID, '%'));
     DECLARE vObj VARCHAR(50) DEFAULT IF(IFNULL(ObjectID, '') = '', '%', ObjectID);
     DECLARE vProj VARCHAR(50) DEFAULT IF(IFNULL(ProjID, '') = '', '%', ProjID);
-    DECLARE vBranch BOOLEAN DEFAULT EXISTS (SELECT 1 FROM CZ_tblPrintListed p WHERE p.SessionID = IFNULL(SessionID, '') AND p.ListID = 'ADB'
-                                                AND p.PrintID NOT IN ('', '<Listed>'));
     DROP TEMPORARY TABLE IF EXISTS CB_tmpCash;
     CREATE TEMPORARY TABLE CB_tmpCash AS
     SELECT e.MRowID, e.DocumentID, e.DocumentDate, e.TransID, e.BranchID, e.Memo1, e.ObjectID, IFNULL(o.ObjectName1, '') AS ObjectName1,
@@ -38,8 +36,7 @@ BEGIN
        AND (vAcct <> '<Listed>%' OR d.AccountID IN (SELECT p.PrintID FROM CZ_tblPrintListed p WHERE p.SessionID = SessionID AND p.ListID = 'CLA'))
        AND (vObj <> '<Listed>' OR e.ObjectID IN (SELECT p.PrintID FROM CZ_tblPrintListed p WHERE p.SessionID = SessionID AND p.ListID = 'CLO'))
        AND (vProj <> '<Listed>' OR e.ProjID IN (SELECT p.PrintID FROM CZ_tblPrintListed p WHERE p.SessionID = SessionID AND p.ListID = 'CLR'))
-       AND (NOT vBranch OR EXISTS (SELECT 1 FROM CZ_tblPrintListed p WHERE p.SessionID = SessionID AND p.ListID = 'ADB'
-                                      AND e.BranchID LIKE REPLACE(p.PrintID, '*', '%')))
+       AND CZ_fnBranch(SessionID, 'ADB', e.BranchID)
        AND (d.AccountID IN (SELECT s.AccountID FROM CB_tblSetup s)
             OR (NOT EXISTS (SELECT 1 FROM CB_tblSetup s2) AND (d.AccountID LIKE '111%' OR d.AccountID LIKE '112%')));
 END //

@@ -244,9 +244,7 @@ BEGIN
                     (SELECT p.PrintID FROM CZ_tblPrintListed p WHERE p.SessionID = SessionID AND p.ListID = 'CLO')))
                AND (IFNULL(PRID, '') = '' OR q.DocumentID LIKE PRID OR (PRID = '<Listed>' AND q.DocumentID IN
                     (SELECT p.PrintID FROM CZ_tblPrintListed p WHERE p.SessionID = SessionID AND p.ListID = 'PR')))
-               AND (NOT EXISTS (SELECT 1 FROM CZ_tblPrintListed p WHERE p.SessionID = SessionID AND p.ListID = 'ADB' AND p.PrintID NOT IN ('', '<Listed>'))
-                    OR EXISTS (SELECT 1 FROM CZ_tblPrintListed p WHERE p.SessionID = SessionID AND p.ListID = 'ADB'
-                                  AND q.BranchID LIKE REPLACE(p.PrintID, '*', '%')))) r
+               AND CZ_fnBranch(SessionID, 'ADB', q.BranchID)) r
      WHERE iPR <> 1 OR r.BaseAmtDP <> r.BaseAmtCP
      ORDER BY r.ObjectID, r.DocumentDate, r.DocumentID;
     CALL CB_spCash_Output(OutputName, Name, IsReturn);

@@ -62,7 +62,6 @@ BEGIN
     DROP TEMPORARY TABLE IF EXISTS GA_tmpHRM;
 END //
 
-
 -- The loan interest run MRowID (DM_tblInterest, its documents in DM_tblInterestDetail): each document's interest on the run's
 -- expense account against its debt account and object, the tax withheld from it on the run's tax account.
 CREATE PROCEDURE GA_spEntryDetail_Inter(IN MRowID VARCHAR(50))

@@ -25,7 +25,8 @@ CREATE FUNCTION GA_fnIn(pSessionID VARCHAR(50), pListID VARCHAR(20), pValue VARC
     READS SQL DATA
 BEGIN
     DECLARE vFilter VARCHAR(50) DEFAULT REPLACE(IFNULL(pFilter, ''), '*', '%');
-    IF pListID IN ('ADB', 'ADT') THEN
+    IF pListID = 'ADB' THEN RETURN CZ_fnBranch(pSessionID, pListID, pValue); END IF;
+    IF pListID = 'ADT' THEN
         RETURN NOT EXISTS (SELECT 1 FROM CZ_tblPrintListed p WHERE p.SessionID = pSessionID AND p.ListID = pListID AND p.PrintID NOT IN ('', '%', '<Listed>'))
             OR EXISTS (SELECT 1 FROM CZ_tblPrintListed p WHERE p.SessionID = pSessionID AND p.ListID = pListID AND IFNULL(pValue, '') LIKE REPLACE(p.PrintID, '*', '%'));
     END IF;

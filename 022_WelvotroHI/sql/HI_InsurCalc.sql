@@ -156,7 +156,7 @@ END //
 CREATE PROCEDURE HI_spInsurCalc_Calc(IN BranchID VARCHAR(10), IN PeriodID VARCHAR(10), IN CreatorID VARCHAR(20), IN SessionID VARCHAR(20))
 BEGIN
     CALL HI_spInsurCalc_Tmp(IFNULL(BranchID, ''), PeriodID);
-    DELETE i FROM HI_tmpInsur i WHERE NOT EV_fnBranchPicked(SessionID, i.BranchID);
+    DELETE i FROM HI_tmpInsur i WHERE NOT CZ_fnBranch(SessionID, 'ADB', i.BranchID);
     DELETE d FROM HI_tblInsurCalcDetail d JOIN HI_tblInsurCalc c ON c.MRowID = d.MRowID
      WHERE c.PeriodID = PeriodID AND c.BranchID IN (SELECT DISTINCT i.BranchID FROM HI_tmpInsur i);
     DELETE c FROM HI_tblInsurCalc c WHERE c.PeriodID = PeriodID AND c.BranchID IN (SELECT DISTINCT i.BranchID FROM HI_tmpInsur i);

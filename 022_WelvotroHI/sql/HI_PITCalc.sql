@@ -147,7 +147,7 @@ END //
 CREATE PROCEDURE HI_spPITCalc_Calc(IN BranchID VARCHAR(10), IN PeriodID VARCHAR(10), IN CreatorID VARCHAR(20), IN SessionID VARCHAR(20))
 BEGIN
     CALL HI_spPITCalc_Tmp(IFNULL(BranchID, ''), PeriodID);
-    DELETE i FROM HI_tmpPIT i WHERE NOT EV_fnBranchPicked(SessionID, i.BranchID);
+    DELETE i FROM HI_tmpPIT i WHERE NOT CZ_fnBranch(SessionID, 'ADB', i.BranchID);
     DELETE d FROM HI_tblPITCalcDetail d JOIN HI_tblPITCalc c ON c.MRowID = d.MRowID
      WHERE c.PeriodID = PeriodID AND c.BranchID IN (SELECT DISTINCT i.BranchID FROM HI_tmpPIT i);
     DELETE c FROM HI_tblPITCalc c WHERE c.PeriodID = PeriodID AND c.BranchID IN (SELECT DISTINCT i.BranchID FROM HI_tmpPIT i);

@@ -358,14 +358,14 @@ DELIMITER //
 
 -- The advance of the work-completion bonus (HKZ1): on the advance sheets (IsAdv) whose last period falls in PeriodID1..PeriodID2, each line's
 -- bonus is advanced whole. A department of '...' takes all; else the sheets that pass the department and branch pickers (WM_fnIn,
--- EV_fnBranchPicked under SessionID).
+-- CZ_fnBranch under SessionID).
 CREATE PROCEDURE HK_spBonus_Adv(IN SessionID VARCHAR(20), IN DepartID VARCHAR(50), IN PeriodID1 VARCHAR(10), IN PeriodID2 VARCHAR(10),
     IN IsPit BOOLEAN, IN IsOut BOOLEAN, IN CreatorID VARCHAR(20))
 BEGIN
     UPDATE HK_tblBonusDetail d JOIN HK_tblBonus b ON b.MRowID = d.MRowID
        SET d.AdvanceBonus = d.BonusAmt, b.IsPIT = IFNULL(IsPit, b.IsPIT), b.IsOut = IFNULL(IsOut, b.IsOut)
      WHERE b.IsAdv = 1 AND b.PeriodID2 BETWEEN IFNULL(PeriodID1, '') AND IFNULL(PeriodID2, '')
-       AND (IFNULL(DepartID, '') = '...' OR WM_fnIn(SessionID, 'ADD', b.DepartID, DepartID)) AND EV_fnBranchPicked(SessionID, b.BranchID);
+       AND (IFNULL(DepartID, '') = '...' OR WM_fnIn(SessionID, 'ADD', b.DepartID, DepartID)) AND CZ_fnBranch(SessionID, 'ADB', b.BranchID);
 END //
 
 -- The bonus moved to salary (HKZ2): on the sheets whose last period falls in PeriodID1..PeriodID2, each line's bonus less what was advanced.
@@ -375,7 +375,7 @@ BEGIN
     UPDATE HK_tblBonusDetail d JOIN HK_tblBonus b ON b.MRowID = d.MRowID
        SET d.SalaryBonus = d.BonusAmt - d.AdvanceBonus, b.IsPIT = IFNULL(IsPit, b.IsPIT), b.IsOut = IFNULL(IsOut, b.IsOut)
      WHERE b.PeriodID2 BETWEEN IFNULL(PeriodID1, '') AND IFNULL(PeriodID2, '')
-       AND (IFNULL(DepartID, '') = '...' OR WM_fnIn(SessionID, 'ADD', b.DepartID, DepartID)) AND EV_fnBranchPicked(SessionID, b.BranchID);
+       AND (IFNULL(DepartID, '') = '...' OR WM_fnIn(SessionID, 'ADD', b.DepartID, DepartID)) AND CZ_fnBranch(SessionID, 'ADB', b.BranchID);
 END //
 
 DELIMITER ;

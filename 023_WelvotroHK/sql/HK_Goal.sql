@@ -438,7 +438,7 @@ BEGIN
                                 WHERE h.ClassID <> 'CL1' AND h.ObjectID = r.DepartID AND h.Periodic = r.Periodic AND h.PeriodID = r.PeriodID), 0)
      WHERE r.Periodic = IFNULL(Periodic, r.Periodic) AND r.PeriodID = IFNULL(PeriodID, '')
        AND (IFNULL(DepartID, '') = '...' OR WM_fnIn(SessionID, 'ADD', r.DepartID, DepartID))
-       AND (IFNULL(EmpID, '') = '...' OR WM_fnIn(SessionID, 'HRE', IFNULL(e.EmpID, ''), EmpID)) AND EV_fnBranchPicked(SessionID, r.BranchID);
+       AND (IFNULL(EmpID, '') = '...' OR WM_fnIn(SessionID, 'HRE', IFNULL(e.EmpID, ''), EmpID)) AND CZ_fnBranch(SessionID, 'ADB', r.BranchID);
 END //
 
 DELIMITER ;

@@ -85,12 +85,12 @@ SELECT e.EmpRowID, e.EmpID, e.EmpName, IFNULL(j.DepartID, '') AS DepartID3,
 
 DELIMITER //
 
--- Whether an employee passes a screen's pickers, as WM_fnIn reads them under SessionID: the branch (ADB rows, EV_fnBranchPicked: with
+-- Whether an employee passes a screen's pickers, as WM_fnIn reads them under SessionID: the branch (ADB rows, CZ_fnBranch: with
 -- none every branch is in), the departments (ADD) and the employees (HRE).
 CREATE FUNCTION HR_fnEmpIn(SessionID VARCHAR(50), BranchID3 VARCHAR(10), DepartID3 VARCHAR(50), EmpID3 VARCHAR(50), DepartID VARCHAR(250),
     EmpID VARCHAR(250)) RETURNS BOOLEAN READS SQL DATA
 BEGIN
-    RETURN EV_fnBranchPicked(SessionID, BranchID3) AND WM_fnIn(SessionID, 'ADD', DepartID3, DepartID) AND WM_fnIn(SessionID, 'HRE', EmpID3, EmpID);
+    RETURN CZ_fnBranch(SessionID, 'ADB', BranchID3) AND WM_fnIn(SessionID, 'ADD', DepartID3, DepartID) AND WM_fnIn(SessionID, 'HRE', EmpID3, EmpID);
 END //
 
 -- The employees as on a day: the job in force (last Date1 up to the day) and whether a leave for good has begun.

@@ -186,24 +186,24 @@ BEGIN
     CALL HR_spEmpList_OnDate(Date2);
     DELETE d FROM HR_tblFoodsEmp d JOIN HR_tblFoods f ON f.MRowID = d.MRowID
      WHERE f.PeriodID = PeriodID AND f.TransID = MenuID AND WM_fnIn(SessionID, 'ADD', f.DepartID, DepartID)
-       AND EV_fnBranchPicked(SessionID, f.BranchID);
+       AND CZ_fnBranch(SessionID, 'ADB', f.BranchID);
     DELETE f FROM HR_tblFoods f WHERE f.PeriodID = PeriodID AND f.TransID = MenuID AND WM_fnIn(SessionID, 'ADD', f.DepartID, DepartID)
-       AND EV_fnBranchPicked(SessionID, f.BranchID);
+       AND CZ_fnBranch(SessionID, 'ADB', f.BranchID);
     INSERT INTO HR_tblFoods (MRowID, BranchID, DepartID, PeriodID, Memo1, TransID, CreatorID)
     SELECT LEFT(REPLACE(UUID(), '-', ''), 20), MIN(e.BranchID3), e.DepartID3, PeriodID, CONCAT('Suất ăn kỳ ', PeriodID), MenuID, IFNULL(UserID, '')
       FROM HR_tmpEmp e
      WHERE e.IsQuited = 0 AND e.DepartID3 <> '' AND WM_fnIn(SessionID, 'ADD', e.DepartID3, DepartID)
-       AND EV_fnBranchPicked(SessionID, e.BranchID3)
+       AND CZ_fnBranch(SessionID, 'ADB', e.BranchID3)
      GROUP BY e.DepartID3;
     INSERT INTO HR_tblFoodsEmp (MRowID, EmpRowID, FoodsID, WorkDate, Quantity, Amount)
     SELECT f.MRowID, e.EmpRowID, l.FoodsID, c.WorkDate, 1, l.Price
       FROM HR_tmpEmp e
-      JOIN HR_tblFoods f ON f.DepartID = e.DepartID3 AND f.PeriodID = PeriodID AND f.TransID = MenuID AND EV_fnBranchPicked(SessionID, f.BranchID)
+      JOIN HR_tblFoods f ON f.DepartID = e.DepartID3 AND f.PeriodID = PeriodID AND f.TransID = MenuID AND CZ_fnBranch(SessionID, 'ADB', f.BranchID)
       JOIN HR_tblFoodsMap m ON m.JobTitleID = e.JobTitleID3
       JOIN HR_tblFoodsList l ON l.FoodsID = m.FoodsID AND l.IsLocked = 0
       JOIN (SELECT DATE_ADD(Date1, INTERVAL s.seq DAY) AS WorkDate FROM seq_0_to_366 s WHERE DATE_ADD(Date1, INTERVAL s.seq DAY) <= Date2) c
         ON c.WorkDate >= IFNULL(e.EnterDate, Date1)
-     WHERE e.IsQuited = 0 AND WM_fnIn(SessionID, 'ADD', e.DepartID3, DepartID) AND EV_fnBranchPicked(SessionID, e.BranchID3);
+     WHERE e.IsQuited = 0 AND WM_fnIn(SessionID, 'ADD', e.DepartID3, DepartID) AND CZ_fnBranch(SessionID, 'ADB', e.BranchID3);
     DROP TEMPORARY TABLE IF EXISTS HR_tmpEmp;
 END //
 
@@ -238,7 +238,7 @@ BEGIN
       LEFT JOIN HR_tblFoodsList l ON l.FoodsID = d.FoodsID
      WHERE d.WorkDate BETWEEN Date1 AND Date2
        AND WM_fnIn(SessionID, 'ADD', e.DepartID3, DepartID) AND WM_fnIn(SessionID, 'CLHJ', e.JobTitleID3, JobTitleID)
-       AND EV_fnBranchPicked(SessionID, e.BranchID3)
+       AND CZ_fnBranch(SessionID, 'ADB', e.BranchID3)
      GROUP BY e.EmpID, e.EmpName, e.DepartID3, e.DepartName, e.JobTitleID3, e.JobTitleName1, d.FoodsID, l.FoodsName
      ORDER BY e.DepartID3, e.EmpID, d.FoodsID;
     DROP TEMPORARY TABLE IF EXISTS HR_tmpEmp;

@@ -131,7 +131,7 @@ BEGIN
       LEFT JOIN CL_tblMaternity k ON k.MaternityID = d.MaternityID
      WHERE d.AlertDate BETWEEN Date1 AND Date2
        AND WM_fnIn(SessionID, 'ADD', e.DepartID3, DepartID) AND WM_fnIn(SessionID, 'CLHJ', e.JobTitleID3, JobTitleID)
-       AND EV_fnBranchPicked(SessionID, e.BranchID3)
+       AND CZ_fnBranch(SessionID, 'ADB', e.BranchID3)
      ORDER BY d.AlertDate, e.EmpID;
     DROP TEMPORARY TABLE IF EXISTS HR_tmpEmp;
     CALL HR_spOutput(OutputName, 'HR_tmpMaternity1', IsReturn);

@@ -11,7 +11,7 @@ BEGIN
     SELECT e.EmpRowID, e.EmpID, e.EmpName, e.SexID, e.BirthDay, e.EnterDate, e.JoinDate, e.IDCard, e.P_Mobile, e.PermanentAddr,
            e.BranchID3 AS BranchID, e.DepartID3 AS DepartID, e.DepartName, e.JobTitleID3 AS JobTitleID, e.JobTitleName1, e.IsQuited
       FROM HR_tmpEmp e
-     WHERE EV_fnBranchPicked(SessionID, e.BranchID3) AND WM_fnIn(SessionID, 'ADD', e.DepartID3, DepartID)
+     WHERE CZ_fnBranch(SessionID, 'ADB', e.BranchID3) AND WM_fnIn(SessionID, 'ADD', e.DepartID3, DepartID)
        AND WM_fnIn(SessionID, 'CLHJ', e.JobTitleID3, JobTitleID);
     DROP TEMPORARY TABLE IF EXISTS HR_tmpEmp;
 END //
@@ -124,7 +124,7 @@ BEGIN
                                              ORDER BY p2.Date1 DESC LIMIT 1)
       LEFT JOIN CL_tblObjectList o ON o.ObjectID = j.DepartID
       LEFT JOIN CL_tblJobTitle t ON t.JobTitleID = j.JobTitleID
-     WHERE j.Date1 BETWEEN Date1 AND Date2 AND EV_fnBranchPicked(SessionID, j.BranchID) AND WM_fnIn(SessionID, 'ADD', j.DepartID, DepartID)
+     WHERE j.Date1 BETWEEN Date1 AND Date2 AND CZ_fnBranch(SessionID, 'ADB', j.BranchID) AND WM_fnIn(SessionID, 'ADD', j.DepartID, DepartID)
        AND WM_fnIn(SessionID, 'CLHJ', j.JobTitleID, JobTitleID)
      ORDER BY j.Date1, e.EmpID;
     CALL HR_spOutput(OutputName, 'HR_tmpViewChange1', IsReturn);

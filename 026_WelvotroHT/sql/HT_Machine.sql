@@ -84,7 +84,7 @@ BEGIN
     DROP TEMPORARY TABLE IF EXISTS HT_tmpEmp;
     CREATE TEMPORARY TABLE HT_tmpEmp AS
     SELECT t.* FROM HR_tmpEmp t
-     WHERE HT_fnIn(SessionID, 'ADD', t.DepartID3, DepartID) AND HT_fnIn(SessionID, 'HRE', t.EmpID, EmpID) AND EV_fnBranchPicked(SessionID, t.BranchID3)
+     WHERE HT_fnIn(SessionID, 'ADD', t.DepartID3, DepartID) AND HT_fnIn(SessionID, 'HRE', t.EmpID, EmpID) AND CZ_fnBranch(SessionID, 'ADB', t.BranchID3)
        AND NOT EXISTS (SELECT 1 FROM HR_tblEmpQuit q WHERE q.EmpRowID = t.EmpRowID AND q.iPause = 0 AND q.Date1 < Date1);
     DROP TEMPORARY TABLE IF EXISTS HR_tmpEmp;
 END //

@@ -172,7 +172,7 @@ BEGIN
       FROM HT_tblItemDetail d JOIN HT_tblItem h ON h.MRowID = d.MRowID LEFT JOIN CL_tblObjectList o ON o.ObjectID = h.DepartID
       LEFT JOIN CL_tblItemSeries s ON s.SeriesID = d.SeriesID LEFT JOIN CL_tblItemList i ON i.ItemID = d.ItemID
      WHERE h.MenuID = 'HTP' AND IFNULL(h.Date1, Date1) <= Date2 AND IFNULL(h.Date2, Date2) >= Date1 AND HT_fnIn(SessionID, 'ADD', h.DepartID, DepartID)
-       AND EV_fnBranchPicked(SessionID, h.BranchID)
+       AND CZ_fnBranch(SessionID, 'ADB', h.BranchID)
      ORDER BY d.SeriesID, d.ItemID, d.StepID, h.Date1;
     CALL HT_spOutput(OutputName, 'HT_tmpItemPriceList', IsReturn);
 END //

@@ -35,8 +35,7 @@ BEGIN
      WHERE f.IsScrap = 0
        AND CASE IFNULL(iMO, 1) WHEN 2 THEN o.OrderDate BETWEEN Date1 AND Date2 WHEN 3 THEN o.iClosed = 0
                                ELSE o.iClosed = 0 AND o.OrderDate <= Date2 END
-       AND (NOT IFNULL(IsBranch, 0) OR NOT EXISTS (SELECT 1 FROM MM_tmpPick k WHERE k.ListID = 'ADB')
-            OR o.BranchID IN (SELECT k.PrintID FROM MM_tmpPick k WHERE k.ListID = 'ADB'))
+       AND (NOT IFNULL(IsBranch, 0) OR CZ_fnBranch(SessionID, 'ADB', o.BranchID))
        AND (IFNULL(MOID, '') IN ('', '%') OR o.OrderID = MOID
             OR (MOID = '<Listed>' AND (o.OrderID IN (SELECT k.PrintID FROM MM_tmpPick k WHERE k.ListID = 'MO')
                                        OR o.MRowID IN (SELECT k.PrintID FROM MM_tmpPick k WHERE k.ListID = 'MO'))))

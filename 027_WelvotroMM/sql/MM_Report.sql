@@ -20,7 +20,7 @@ BEGIN
       FROM GA_tblEntry e JOIN MM_tblProductF f ON f.MRowID = e.MRowID JOIN MM_tblOrder o ON o.MRowID = f.MOMRowID
       LEFT JOIN CL_tblObjectList c ON c.ObjectID = e.ObjectID LEFT JOIN CL_tblItemList t ON t.ItemID = f.FItemID
      WHERE e.TransID = 'MF' AND f.IsScrap = 0 AND e.DocumentDate BETWEEN Date1 AND Date2
-       AND (NOT EXISTS (SELECT 1 FROM MM_tmpPick k WHERE k.ListID = 'ADB') OR e.BranchID IN (SELECT k.PrintID FROM MM_tmpPick k WHERE k.ListID = 'ADB'))
+       AND CZ_fnBranch(SessionID, 'ADB', e.BranchID)
        AND (IFNULL(ObjectID, '') IN ('', '%') OR e.ObjectID = ObjectID
             OR (ObjectID = '<Listed>' AND e.ObjectID IN (SELECT k.PrintID FROM MM_tmpPick k WHERE k.ListID = 'CLO')))
        AND (IFNULL(MOID, '') IN ('', '%') OR o.OrderID = MOID OR o.MRowID = MOID
@@ -90,8 +90,7 @@ BEGIN
      WHERE e.DocumentDate BETWEEN Date1 AND Date2 AND e.SysID <> 'MOC'
        AND NOT (i.IsInput AND EXISTS (SELECT 1 FROM MM_tblOrderF f WHERE f.MRowID = i.MOMRowID AND f.FItemID = i.ItemID))
        AND (IFNULL(iTrans, 1) NOT IN (2, 3) OR o.TransID = IF(iTrans = 2, 'MO', 'OO'))
-       AND (NOT IFNULL(IsBranch, 0) OR NOT EXISTS (SELECT 1 FROM MM_tmpPick k WHERE k.ListID = 'ADB')
-            OR e.BranchID IN (SELECT k.PrintID FROM MM_tmpPick k WHERE k.ListID = 'ADB'))
+       AND (NOT IFNULL(IsBranch, 0) OR CZ_fnBranch(SessionID, 'ADB', e.BranchID))
        AND (IFNULL(MOID, '') IN ('', '%') OR o.OrderID = MOID
             OR (MOID = '<Listed>' AND (o.OrderID IN (SELECT k.PrintID FROM MM_tmpPick k WHERE k.ListID = 'MO')
                                        OR o.MRowID IN (SELECT k.PrintID FROM MM_tmpPick k WHERE k.ListID = 'MO'))))
@@ -142,8 +141,7 @@ BEGIN
       LEFT JOIN SM_tblOrder so ON so.MRowID = m.SOMRowID LEFT JOIN SM_tblOrderItem d ON d.RowID = m.SODRowID
      WHERE e.DocumentDate BETWEEN Date1 AND Date2
        AND (IFNULL(iTrans, 1) NOT IN (2, 3) OR o.TransID = IF(iTrans = 2, 'MO', 'OO'))
-       AND (NOT IFNULL(IsBranch, 0) OR NOT EXISTS (SELECT 1 FROM MM_tmpPick k WHERE k.ListID = 'ADB')
-            OR e.BranchID IN (SELECT k.PrintID FROM MM_tmpPick k WHERE k.ListID = 'ADB'))
+       AND (NOT IFNULL(IsBranch, 0) OR CZ_fnBranch(SessionID, 'ADB', e.BranchID))
        AND (IFNULL(MOID, '') IN ('', '%') OR o.OrderID = MOID
             OR (MOID = '<Listed>' AND (o.OrderID IN (SELECT k.PrintID FROM MM_tmpPick k WHERE k.ListID = 'MO')
                                        OR o.MRowID IN (SELECT k.PrintID FROM MM_tmpPick k WHERE k.ListID = 'MO'))))

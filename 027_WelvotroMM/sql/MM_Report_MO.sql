@@ -49,8 +49,7 @@ BEGIN
      WHERE (IFNULL(iTrans, 1) NOT IN (2, 3) OR o.TransID = IF(iTrans = 2, 'MO', 'OO'))
        AND CASE IFNULL(iMO, 0) WHEN 1 THEN o.iClosed = 0 AND o.OrderDate <= Date2 WHEN 2 THEN o.OrderDate BETWEEN Date1 AND Date2
                                WHEN 3 THEN o.iClosed = 0 ELSE o.OrderDate <= Date2 END
-       AND (NOT IFNULL(IsBranch, 0) OR NOT EXISTS (SELECT 1 FROM MM_tmpRptPick k WHERE k.ListID = 'ADB')
-            OR o.BranchID IN (SELECT k.PrintID FROM MM_tmpRptPick k WHERE k.ListID = 'ADB'))
+       AND (NOT IFNULL(IsBranch, 0) OR CZ_fnBranch(SessionID, 'ADB', o.BranchID))
        AND (MM_fnRptIn(o.OrderID, MOID, 'MO') OR MM_fnRptIn(o.MRowID, MOID, 'MO')) AND MM_fnRptIn(o.ObjectID, ObjectID, 'CLO')
        AND MM_fnRptIn(o.StageID, StageID, 'CLXMS') AND MM_fnRptIn(IFNULL(s.OrderID, ''), SOID, 'SO') AND MM_fnRptIn(IFNULL(p.MasterID, ''), MPID, 'MP')
        AND MM_fnRptIn(IFNULL(d.ItemID, f.FItemID), RItemID, 'CLIR') AND MM_fnRptIn(f.FItemID, FItemID, 'CLIF')

@@ -25,8 +25,7 @@ BEGIN
       LEFT JOIN SM_tblOrderItem d ON d.RowID = i.SODRowID LEFT JOIN MM_tblMaster p ON p.MRowID = i.MPMRowID
      WHERE (IFNULL(iTrans, 1) NOT IN (2, 3) OR h.TransID = IF(iTrans = 2, 'MR', 'OR'))
        AND IF(IFNULL(iMR, 0) = 1, h.iClosed = 0 AND h.RequireDate <= Date2, h.RequireDate BETWEEN Date1 AND Date2)
-       AND (NOT IFNULL(IsBranch, 0) OR NOT EXISTS (SELECT 1 FROM MM_tmpRptPick k WHERE k.ListID = 'ADB')
-            OR h.BranchID IN (SELECT k.PrintID FROM MM_tmpRptPick k WHERE k.ListID = 'ADB'))
+       AND (NOT IFNULL(IsBranch, 0) OR CZ_fnBranch(SessionID, 'ADB', h.BranchID))
        AND MM_fnRptIn(h.RequireID, MRID, 'MR') AND MM_fnRptIn(h.ObjectID, ObjectID, 'CLO') AND MM_fnRptIn(h.StageID, StageID, 'CLXMS')
        AND MM_fnRptIn(IFNULL(s.OrderID, ''), SOID, 'SO') AND MM_fnRptIn(IFNULL(p.MasterID, ''), MPID, 'MP')
        AND MM_fnRptIn(IFNULL(d.ItemID, i.FItemID), RItemID, 'CLIR') AND MM_fnRptIn(i.FItemID, ItemID, 'CLI')
@@ -102,8 +101,7 @@ BEGIN
       LEFT JOIN CL_tblItemList c ON c.ItemID = r.ItemID LEFT JOIN SM_tblOrder s ON s.MRowID = r.SOMRowID
       LEFT JOIN SM_tblOrderItem d ON d.RowID = r.SODRowID
      WHERE IF(IFNULL(iMP, 0) = 1, h.iClosed = 0 AND h.MasterDate <= Date2, h.MasterDate BETWEEN Date1 AND Date2)
-       AND (NOT IFNULL(IsBranch, 0) OR NOT EXISTS (SELECT 1 FROM MM_tmpRptPick k WHERE k.ListID = 'ADB')
-            OR h.BranchID IN (SELECT k.PrintID FROM MM_tmpRptPick k WHERE k.ListID = 'ADB'))
+       AND (NOT IFNULL(IsBranch, 0) OR CZ_fnBranch(SessionID, 'ADB', h.BranchID))
        AND MM_fnRptIn(h.MasterID, MPID, 'MP') AND MM_fnRptIn(IFNULL(s.OrderID, ''), SOID, 'SO')
        AND MM_fnRptIn(IFNULL(d.ItemID, r.ItemID), RItemID, 'CLIR') AND MM_fnRptIn(r.ItemID, ItemID, 'CLI')
        AND MM_fnRptIn(h.CreatorID, CreatorID, 'ADU');

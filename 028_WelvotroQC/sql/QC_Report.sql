@@ -39,7 +39,7 @@ BEGIN
       LEFT JOIN CL_tblItemList t ON t.ItemID = i.ItemID
       LEFT JOIN SM_tblOrder so ON so.MRowID = i.SOMRowID
      WHERE (Date1 IS NULL OR c.CheckDate >= Date1) AND (Date2 IS NULL OR c.CheckDate <= Date2)
-       AND (NOT EXISTS (SELECT 1 FROM QC_tmpPick k WHERE k.ListID = 'ADB') OR c.BranchID IN (SELECT k.PrintID FROM QC_tmpPick k WHERE k.ListID = 'ADB'))
+       AND CZ_fnBranch(SessionID, 'ADB', c.BranchID)
        AND (IFNULL(ObjectID, '') IN ('', '%') OR c.ObjectID = ObjectID
             OR (ObjectID = '<Listed>' AND c.ObjectID IN (SELECT k.PrintID FROM QC_tmpPick k WHERE k.ListID = 'CLO')))
        AND (IFNULL(StaffID, '') IN ('', '%') OR c.StaffID = StaffID

@@ -79,7 +79,7 @@ BEGIN
       LEFT JOIN CL_tblObjectList o ON o.ObjectID = e.ObjectID
       LEFT JOIN CL_tblItemList t ON t.ItemID = i.ItemID
      WHERE IFNULL(q.DevDate, e.DocumentDate) BETWEEN Date1 AND Date2 AND YP_fnIn(SessionID, 'ADT', q.TransIV, TransID)
-       AND EV_fnBranchPicked(SessionID, e.BranchID)
+       AND CZ_fnBranch(SessionID, 'ADB', e.BranchID)
        AND YP_fnIn(SessionID, 'CLO', e.ObjectID, ObjectID) AND YP_fnIn(SessionID, 'CLT', q.DevTruckID, TruckID)
        AND (IFNULL(ObjTruckID, '') IN ('', '%') OR EXISTS (SELECT 1 FROM CL_tblTruckList k WHERE k.TruckID = q.DevTruckID
                                                             AND YP_fnIn(SessionID, 'CLOT', k.ObjectID, ObjTruckID)))

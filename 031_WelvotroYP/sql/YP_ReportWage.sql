@@ -24,7 +24,7 @@ BEGIN
       LEFT JOIN HR_tblEmpList h ON h.EmpRowID = c.EmpRowID
      WHERE YP_fnPick(SessionID, '', TransID, c.TransID) AND c.WorkDate BETWEEN Date1 AND Date2
        AND YP_fnPick(SessionID, 'ADD', DepartID, IFNULL(d.DepartID, '')) AND YP_fnPick(SessionID, 'EMG', ProdLineID, IFNULL(m.ProdLineID, ''))
-       AND YP_fnPick(SessionID, 'HRE', EmpID, IFNULL(h.EmpID, '')) AND EV_fnBranchPicked(SessionID, IFNULL(m.BranchID, ''))
+       AND YP_fnPick(SessionID, 'HRE', EmpID, IFNULL(h.EmpID, '')) AND CZ_fnBranch(SessionID, 'ADB', IFNULL(m.BranchID, ''))
      ORDER BY c.WorkDate, h.EmpID, c.MachineID;
 END //
 
@@ -169,7 +169,7 @@ BEGIN
      WHERE s.MenuID LIKE CONCAT(TransID, '%') AND s.WorkDate BETWEEN Date1 AND Date2 AND YP_fnPick(SessionID, 'ADD', DepartID, s.DepartID)
        AND YP_fnPick(SessionID, 'HRE', EmpID, IFNULL(h.EmpID, '')) AND YP_fnPick(SessionID, 'CLID', SeriesID, d.SeriesID)
        AND YP_fnPick(SessionID, 'CLI', ProductID, d.ItemID) AND YP_fnPick(SessionID, 'CLXMJ', StepID, d.StepID)
-       AND EV_fnBranchPicked(SessionID, IFNULL(m.BranchID, ''))
+       AND CZ_fnBranch(SessionID, 'ADB', IFNULL(m.BranchID, ''))
      ORDER BY s.WorkDate, s.DepartID, d.MachineID, h.EmpID;
     CALL YP_spOut(OutputName, 'tmp37Other', IsReturn);
 END //
