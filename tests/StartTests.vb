@@ -36,4 +36,21 @@ Public Class StartTests
         Assert.True(CType(JS_MainForm, frmMain).Controls.OfType(Of AD_ucMenu).Any())
     End Sub
 
+    <Fact>
+    Public Sub SetupLoad_LoadsTheSharedListsThatIstAndDzaReadOpenedFirst()
+        Dim failed As Exception = Nothing
+        Dim handler As Threading.ThreadExceptionEventHandler = Sub(s, e) failed = e.Exception
+        AddHandler Application.ThreadException, handler
+        Try
+            For Each code In {"IST", "DZA"}
+                JS_dtItem = Nothing : JS_dtOrgl = Nothing : JS_dtAcct = Nothing : JS_dtProj = Nothing : JS_dtJob = Nothing : JS_dtCost = Nothing
+                Program.SetupLoad()
+                Session.Open(code).Dispose()
+            Next
+        Finally
+            RemoveHandler Application.ThreadException, handler
+        End Try
+        Assert.Null(failed)
+    End Sub
+
 End Class

@@ -29,6 +29,10 @@ Public Module Program
         AD_Menu.AD_Setup1_Load()
         AD_Menu.AD_Setup2_Load()
         Call New CL.CL_slkObjectList().DataLoad()
+        ' The shared lists that screens read before they create a list of their own (IST the items, DZA the currencies,
+        ' accounts, projects, jobs and cost items): each loader fills its list on creation while it is still empty.
+        Dim loaders As Object() = {New CL.CL_slkItemList(), New CL.CL_cmbForgList(), New CL.CL_cmbAccountList(),
+                                   New CL.CL_slkProjList(), New CL.CL_slkJobList(), New CL.CL_slkCostList()}
     End Sub
 
 End Module
