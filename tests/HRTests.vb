@@ -37,6 +37,9 @@ Public Class HRTests
         Exec("DELETE FROM HT_tblShiftList WHERE ShiftID = 'THRS'")
         Exec("DELETE FROM HR_tblFoods WHERE MRowID = 'THR1P'")
         Exec("DELETE FROM HR_tblFoodsList WHERE FoodsID = 'THRF'")
+        Exec("DELETE FROM HR_tblFoodsMap WHERE FoodsID = 'THRF'")
+        Exec("DELETE FROM HR_tblFoods WHERE TransID = 'HRF'")
+        Exec("DELETE FROM AD_tblBranchList WHERE BranchID = 'CN02'")
         For Each t In {"Allowance", "AllowanceApply", "AllowanceGift"}
             Exec("DELETE FROM HR_tbl" & t & " WHERE AllowanceID IN ('THRA', 'THRG')")
         Next
@@ -333,6 +336,47 @@ Public Class HRTests
         Session.Press(screen, "btnGrid")
         Dim view = Session.Find(Of GridView)(screen, "dgvView")
         Assert.Equal({"THRDA", "THRDB"}, Enumerable.Range(0, view.RowCount).Select(Function(i) CStr(view.GetRowCellValue(i, "DepartID"))).Where(Function(d) d.StartsWith("THRD")).ToArray())
+    End Sub
+
+    ' THR1 in CN01 and THR2 in a second branch, CN02 (a row of AD's branch list), both of job title THRJ in department THRDA.
+    Private Sub TwoBranches()
+        Employee()
+        Employee2("Female")
+        Exec("INSERT IGNORE INTO AD_tblBranchList (BranchID, BranchName1) VALUES ('CN02', 'Chi nhánh 2')")
+        Exec("INSERT IGNORE INTO CL_tblJobTitle (JobTitleID, JobTitleName1) VALUES ('THRJ', 'Thợ HR')")
+        Exec("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, IsDepartment) VALUES ('THRDA', 'Phòng A', 1)")
+        Exec("UPDATE HR_tblEmpJob SET JobTitleID = 'THRJ', DepartID = 'THRDA', BranchID = IF(EmpRowID = 'THR2', 'CN02', 'CN01') WHERE EmpRowID IN ('THR1', 'THR2')")
+    End Sub
+
+    ' HR79 with a branch pattern typed (CN*) counts both branches' employees; with CN02 typed, CN02's alone.
+    <Fact>
+    Public Sub HeadCount_TakesTheBranchOrPatternTyped()
+        TwoBranches()
+        Dim screen = Session.Open("HR79")
+        Dim view = Session.Find(Of GridView)(screen, "dgvView")
+        For Each typed In {"CN*", "CN02"}
+            Session.Enter(Session.Find(Of Control)(screen, "AP_Branch1"), "txtID", typed)
+            Session.Press(screen, "btnGrid")
+            Dim shown = Enumerable.Range(0, view.RowCount).Where(Function(i) CStr(view.GetRowCellValue(i, "JobTitleID")) = "THRJ")
+            Assert.Equal(If(typed = "CN*", "CN01 CN02", "CN02"), String.Join(" ", shown.Select(Function(i) CStr(view.GetRowCellValue(i, "BranchID"))).OrderBy(Function(b) b)))
+        Next
+    End Sub
+
+    ' HRF for both branches (CN* typed) with its per-unit box ticked makes a meal sheet for each branch's department, each with its
+    ' own branch's worker.
+    <Fact>
+    Public Sub FoodsCalc_PerUnitFilesEachWorkerOnHisUnitsSheet()
+        TwoBranches()
+        Exec("INSERT INTO HR_tblFoodsList (FoodsID, FoodsName, Price) VALUES ('THRF', 'Suất ăn HR', 25000)")
+        Exec("INSERT INTO HR_tblFoodsMap (FoodsID, JobTitleID) VALUES ('THRF', 'THRJ')")
+        OnDialog(Of HR_frmFoodsCalc)(Sub(f)
+                                         Dim branch = Session.Find(Of Welvotro.AP.AP_ucBranch)(f, "AP_Branch1")
+                                         Session.Enter(branch, "txtID", "CN*")
+                                         branch.IsBranch = True
+                                         Session.Press(f, "btnPrint")
+                                     End Sub, Sub() Welvotro.AP.AP_Menu.MenuMdi(New JS_MenuAllow With {.MenuID = "HRF"}))
+        Dim filed = Rows("SELECT DISTINCT CONCAT(f.BranchID, '/', f.DepartID, '/', d.EmpRowID) FROM HR_tblFoods f JOIN HR_tblFoodsEmp d ON d.MRowID = f.MRowID WHERE f.TransID = 'HRF' ORDER BY 1")
+        Assert.Equal({"CN01/THRDA/THR1", "CN02/THRDA/THR2"}, filed.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
     End Sub
 
     ' Each report's Print previews its template (ReportID the menu code) over the rows its procedure wrote: the employee's row that the

@@ -325,7 +325,7 @@ Public Class HSTests
     <Fact>
     Public Sub Loan_KeepsTheBalanceAndTheSalaryRunTakesTheRepayment()
         Staff()
-        Exec("REPLACE INTO HR_tblAllowance (AllowanceID, AllowanceName1, BranchID) VALUES ('HSTK', 'Khấu trừ thử', 'CN01')")
+        Exec("REPLACE INTO HR_tblAllowance (AllowanceID, AllowanceName1, BranchID, CalcID) VALUES ('HSTK', 'Khấu trừ thử', 'CN01', 'C49')")
         Dim prev = CStr(Scalar("SELECT MAX(p.PeriodID) FROM AD_tblPeriodList p WHERE p.iPeriodic = 1 AND p.PeriodID < '" & JS_PeriodID & "'"))
         Dim screen = Session.Open("HSL")
         Session.Press(screen, "btnAdd")

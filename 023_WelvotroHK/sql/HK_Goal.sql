@@ -255,7 +255,7 @@ END //
 
 CREATE PROCEDURE HK_spResultIndex4_Load(IN MRowID VARCHAR(20), IN GMRowID VARCHAR(20), IN IsTemp BOOLEAN)
 BEGIN
-    SELECT d.RowID, d.Index4ID, IFNULL(i.Index4Name1, '') AS Index4Name1, IFNULL(i.UMName, '') AS UMName,
+    SELECT d.RowID, d.Index4ID, IFNULL(i.Index4Name1, '') AS Index4Name1, IFNULL(i.UMName, '') AS UMName, IFNULL(i.ValueRule, '') AS ValueRule,
            IFNULL(g.ValueG4, 0) AS ValueG4, IFNULL(g.ScoreG4, 0) AS ScoreG4,
            d.ValueID, IFNULL(v.ValueName1, '') AS ValueName1, d.ValueR4, d.ScoreR4, d.IsFixed, d.Remark
       FROM HK_tblResultIndex4 d LEFT JOIN HK_tblIndex4 i ON i.Index4ID = d.Index4ID
@@ -275,7 +275,8 @@ END //
 -- The goal's indicators with blank results, for a new result sheet.
 CREATE PROCEDURE HK_spResultIndex4_Get(IN GMRowID VARCHAR(20), IN PeriodID VARCHAR(10), IN ObjectID VARCHAR(50))
 BEGIN
-    SELECT 0 AS RowID, g.Index4ID, IFNULL(i.Index4Name1, '') AS Index4Name1, IFNULL(i.UMName, '') AS UMName, g.ValueG4, g.ScoreG4,
+    SELECT 0 AS RowID, g.Index4ID, IFNULL(i.Index4Name1, '') AS Index4Name1, IFNULL(i.UMName, '') AS UMName, IFNULL(i.ValueRule, '') AS ValueRule,
+           g.ValueG4, g.ScoreG4,
            '' AS ValueID, '' AS ValueName1, CAST(0 AS DECIMAL(18,4)) AS ValueR4, CAST(0 AS DECIMAL(18,4)) AS ScoreR4, FALSE AS IsFixed, '' AS Remark
       FROM HK_tblGoalIndex4 g LEFT JOIN HK_tblIndex4 i ON i.Index4ID = g.Index4ID
      WHERE g.MRowID = IFNULL(GMRowID, '') AND IFNULL(GMRowID, '') <> ''

@@ -166,7 +166,7 @@ BEGIN
       JOIN HR_tblFoodsList l ON l.FoodsID = m.FoodsID AND l.IsLocked = 0
       JOIN (SELECT DATE_ADD(d1, INTERVAL s.seq DAY) AS WorkDate FROM seq_0_to_366 s WHERE DATE_ADD(d1, INTERVAL s.seq DAY) <= d2) c
         ON c.WorkDate >= IFNULL(e.EnterDate, d1)
-     WHERE e.IsQuited = 0 AND WM_fnIn('', 'ADB', e.BranchID3, BranchID) AND WM_fnIn('', 'ADD', e.DepartID3, DepartID)
+     WHERE e.IsQuited = 0 AND (IFNULL(BranchID, '') = '' OR e.BranchID3 = BranchID) AND WM_fnIn('', 'ADD', e.DepartID3, DepartID)
      ORDER BY e.EmpID, c.WorkDate, l.FoodsID;
     DROP TEMPORARY TABLE IF EXISTS HR_tmpEmp;
 END //
@@ -178,8 +178,8 @@ BEGIN
     VALUES (SessionID, IFNULL(EmpRowID, ''), IFNULL(FoodsID, ''), WorkDate, IFNULL(Quantity, 0), IFNULL(Amount, 0), IFNULL(Remark, ''));
 END //
 
--- HRF: one document a department for the period, made anew from the job titles' meals; the documents HRF made before for the
--- departments (and branches) picked are replaced.
+-- HRF: one document a department for the period (with the per-unit box ticked, one a unit and department), made anew from the job
+-- titles' meals; the documents HRF made before for the departments (and branches) picked are replaced.
 CREATE PROCEDURE HR_spFoods_Calc(IN SessionID VARCHAR(20), IN PeriodID VARCHAR(10), IN DepartID VARCHAR(50), IN Date1 DATE, IN Date2 DATE,
     IN IsBranch BOOLEAN, IN MenuID VARCHAR(10), IN UserID VARCHAR(20))
 BEGIN
@@ -194,11 +194,11 @@ BEGIN
       FROM HR_tmpEmp e
      WHERE e.IsQuited = 0 AND e.DepartID3 <> '' AND WM_fnIn(SessionID, 'ADD', e.DepartID3, DepartID)
        AND CZ_fnBranch(SessionID, 'ADB', e.BranchID3)
-     GROUP BY e.DepartID3;
+     GROUP BY IF(IsBranch, e.BranchID3, ''), e.DepartID3;
     INSERT INTO HR_tblFoodsEmp (MRowID, EmpRowID, FoodsID, WorkDate, Quantity, Amount)
     SELECT f.MRowID, e.EmpRowID, l.FoodsID, c.WorkDate, 1, l.Price
       FROM HR_tmpEmp e
-      JOIN HR_tblFoods f ON f.DepartID = e.DepartID3 AND f.PeriodID = PeriodID AND f.TransID = MenuID AND CZ_fnBranch(SessionID, 'ADB', f.BranchID)
+      JOIN HR_tblFoods f ON f.DepartID = e.DepartID3 AND (NOT IsBranch OR f.BranchID = e.BranchID3) AND f.PeriodID = PeriodID AND f.TransID = MenuID AND CZ_fnBranch(SessionID, 'ADB', f.BranchID)
       JOIN HR_tblFoodsMap m ON m.JobTitleID = e.JobTitleID3
       JOIN HR_tblFoodsList l ON l.FoodsID = m.FoodsID AND l.IsLocked = 0
       JOIN (SELECT DATE_ADD(Date1, INTERVAL s.seq DAY) AS WorkDate FROM seq_0_to_366 s WHERE DATE_ADD(Date1, INTERVAL s.seq DAY) <= Date2) c
