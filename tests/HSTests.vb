@@ -130,15 +130,23 @@ Public Class HSTests
         Assert.Equal("HST1=6527500 HST2=" & Math.Round(6500000D * work / 26).ToString("0"), Cells(Session.Find(Of GridView)(report, "dgbGrid"), "RemainAmt"))
     End Sub
 
+    ' HST1's pieces of each series on the period's first day (an HT22 sheet), each series at its rate on the period's rate sheet (HTP).
+    Private Shared Sub Pieces(ParamArray lines As (Series As String, Qty As Integer, Rate As Integer)())
+        Dim p = "'" & JS_PeriodID & "'", d1 = "(SELECT p.Date1 FROM AD_tblPeriodList p WHERE p.PeriodID = " & p & ")"
+        Exec("INSERT INTO HT_tblItem (MRowID, MenuID, BranchID, PeriodID, PeriodID1, PeriodID2, WorkDate) SELECT 'HSTI', 'HT22', 'CN01', " & p & ", '', '', " & d1 &
+             " UNION ALL SELECT 'HSTR', 'HTP', 'CN01', '', " & p & ", " & p & ", NULL")
+        For Each l In lines
+            Exec("INSERT INTO HT_tblItemDetail (MRowID, EmpRowID, WorkDate, SeriesID, QtyUM, Price1) SELECT 'HSTI', 'HST1', " & d1 & ", '" & l.Series & "', " & l.Qty &
+                 ", 0 UNION ALL SELECT 'HSTR', '', NULL, '" & l.Series & "', 0, " & l.Rate)
+        Next
+    End Sub
+
     ' HS98: HST1's 200 pieces of the period (an HT22 sheet) at the rate sheet's (HTP) 2,300 for their series are his piece pay, added to
     ' his pay; HS34 lists it.
     <Fact>
     Public Sub MasterCalc_PaysThePiecesAtTheirRate()
         Staff()
-        Dim p = "'" & JS_PeriodID & "'", d1 = "(SELECT p.Date1 FROM AD_tblPeriodList p WHERE p.PeriodID = " & p & ")"
-        Exec("INSERT INTO HT_tblItem (MRowID, MenuID, BranchID, PeriodID, PeriodID1, PeriodID2, WorkDate) SELECT 'HSTI', 'HT22', 'CN01', " & p & ", '', '', " & d1 &
-             " UNION ALL SELECT 'HSTR', 'HTP', 'CN01', '', " & p & ", " & p & ", NULL")
-        Exec("INSERT INTO HT_tblItemDetail (MRowID, EmpRowID, WorkDate, SeriesID, QtyUM, Price1) SELECT 'HSTI', 'HST1', " & d1 & ", 'HSTS', 200, 0 UNION ALL SELECT 'HSTR', '', NULL, 'HSTS', 0, 2300")
+        Pieces(("HSTS", 200, 2300))
         Run(Of Welvotro.HS.HS_frmMaster_Calc)("HS98")
         Assert.Equal("460000 10460000", Amount("HS_tblSalary", "SalaryAmt2", "EmpRowID = 'HST1'") & " " & Amount("HS_tblSalary", "SalaryAmt", "EmpRowID = 'HST1'"))
         Dim report = Session.Open("HS34")
@@ -212,10 +220,7 @@ Public Class HSTests
         Run(Of Welvotro.HS.HS_frmMaster_Calc)("HS99", Sub(f) Session.Enter(f, "chkIsCheck", False))
         Session.Press(report, "btnGrid")
         Dim plain = Cells(grid, "SalaryAmt1")
-        Exec("REPLACE INTO HT_tblShiftList (ShiftID, ShiftName1, ShiftWork, ShiftHour, Factor2) VALUES ('HSTW', 'Ca thử', 1, 8, 1.5)")
-        Exec("INSERT INTO HT_tblTime (MRowID, MenuID, BranchID) VALUES ('HSTT', 'HTV', 'CN01')")
-        Exec("INSERT INTO HT_tblTimeDetail (MRowID, EmpRowID, ShiftID, WorkDate, WorkHour1, WorkHourT1) SELECT 'HSTT', 'HST1', 'HSTW', p.Date1, 10, 2 " &
-             "FROM AD_tblPeriodList p WHERE p.PeriodID = '" & JS_PeriodID & "'")
+        Overtime()
         Run(Of Welvotro.HS.HS_frmMaster_Calc)("HS99", Sub(f) Session.Enter(f, "chkIsCheck", False))
         Session.Press(report, "btnGrid")
         Assert.Equal(plain, Cells(grid, "SalaryAmt1S"))
@@ -223,8 +228,54 @@ Public Class HSTests
                      Cells(grid, "SalaryAmt1").Split(" "c)(0))
     End Sub
 
+    ' HST1's time sheet line on the period's first day: 10 hours, 2 of them overtime, on an 8-hour shift with overtime factor 1.5.
+    Private Shared Sub Overtime()
+        Exec("REPLACE INTO HT_tblShiftList (ShiftID, ShiftName1, ShiftWork, ShiftHour, Factor2) VALUES ('HSTW', 'Ca thử', 1, 8, 1.5)")
+        Exec("INSERT INTO HT_tblTime (MRowID, MenuID, BranchID) VALUES ('HSTT', 'HTV', 'CN01')")
+        Exec("INSERT INTO HT_tblTimeDetail (MRowID, EmpRowID, ShiftID, WorkDate, WorkHour1, WorkHourT1) SELECT 'HSTT', 'HST1', 'HSTW', p.Date1, 10, 2 " &
+             "FROM AD_tblPeriodList p WHERE p.PeriodID = '" & JS_PeriodID & "'")
+    End Sub
+
+    ' HS99 then HS33: the sheet's 2 overtime hours of HST1 show with their pay at 100 % and above it, within his time pay.
+    <Fact>
+    Public Sub SalaryTime_ShowsTheSheetsOvertime()
+        Staff()
+        Overtime()
+        Run(Of Welvotro.HS.HS_frmMaster_Calc)("HS99", Sub(f) Session.Enter(f, "chkIsCheck", False))
+        Dim report = Session.Open("HS33")
+        Session.Press(report, "btnGrid")
+        Dim grid = Session.Find(Of GridView)(report, "dgbGrid")
+        Assert.Equal("HST1=2 HST1=96154 HST1=48077 HST1=10144231", String.Join(" ", {"WorkHour1T", "SalaryAmt1A", "SalaryAmt1T", "SalaryAmt"}.Select(Function(c) Cells(grid, c).Split(" "c)(0))))
+    End Sub
+
+    ' HS98 then HS34 with series HSTS typed in its box, of HST1's two (100 HSTS pieces at 2,000, 50 HSTU at 1,160): the HSTS pieces and their pay alone.
+    <Fact>
+    Public Sub SalaryItem_ShowsThePickedSeriesAlone()
+        Staff()
+        Exec("INSERT IGNORE INTO CL_tblItemSeries (SeriesID, SeriesName1) VALUES ('HSTS', 'Dòng S'), ('HSTU', 'Dòng U')")
+        Pieces(("HSTS", 100, 2000), ("HSTU", 50, 1160))
+        Run(Of Welvotro.HS.HS_frmMaster_Calc)("HS98")
+        Dim report = Session.Open("HS34")
+        Session.Enter(Session.Find(Of Control)(report, "AP_SeriesListed1"), "txtID", "HSTS")
+        Session.Press(report, "btnGrid")
+        Dim grid = Session.Find(Of GridView)(report, "dgbGrid")
+        Assert.Equal("HST1=100 HST1=200000", Cells(grid, "QtyUMS") & " " & Cells(grid, "SalaryAmt"))
+    End Sub
+
+    ' HS93 with only "Lương trong giờ" ticked advances HST1 his basic pay's share alone; with all four, his bonus pay's share too.
+    <Fact>
+    Public Sub Advance_PaysTheKindsTicked()
+        Staff()
+        Exec("UPDATE HR_tblEmpSalary SET SalaryBonus = 2000000 WHERE EmpRowID = 'HST1'")
+        Dim paid = Function(kinds As String()) As Decimal
+                       Run(Of Welvotro.HS.HS_frmAdvance_Calc)("HS93", Sub(f) Array.ForEach(kinds, Sub(k) Session.Enter(f, k, True)))
+                       Return CDec(Amount("HS_tblPaymentDetail", "Amount", "EmpRowID = 'HST1'"))
+                   End Function
+        Assert.True(paid({"chkOS"}) < paid({"chkOS", "chkOA", "chkOT", "chkBSC"}))
+    End Sub
+
     ' HSV then HS93: the advance amount set for HST1 is what the advance run pays him; HST2, with none, gets his basic pay's share
-    ' up to the advance date (the period's end) at 100 %, rounded to thousands. A second run replaces the first's slip.
+    ' up to the advance date (the period's end) at 100 %, rounded to thousands, with "Lương trong giờ" ticked. A second run replaces the first's slip.
     <Fact>
     Public Sub Advance_PaysTheAmountSetOrTheShareEarned()
         Staff()
@@ -237,7 +288,10 @@ Public Class HSTests
         Assert.Equal("2500000", Amount("HR_tblEmpSalary", "AdvanceAmt", "EmpRowID = 'HST1'"))
         Dim p = CType(Scalar("SELECT CONCAT(p.Date1, '|', p.Date2) FROM AD_tblPeriodList p WHERE p.PeriodID = '" & JS_PeriodID & "'"), String).Split("|"c)
         For i = 1 To 2
-            Run(Of Welvotro.HS.HS_frmAdvance_Calc)("HS93", Sub(f) Session.Enter(f, "cldDate", CDate(p(1))))
+            Run(Of Welvotro.HS.HS_frmAdvance_Calc)("HS93", Sub(f)
+                                                              Session.Enter(f, "cldDate", CDate(p(1)))
+                                                              Session.Enter(f, "chkOS", True)
+                                                          End Sub)
         Next
         Dim days = (CDate(p(1)) - CDate(p(0))).Days + 1
         Assert.Equal("2500000", Amount("HS_tblPaymentDetail", "Amount", "EmpRowID = 'HST1'"))
@@ -374,6 +428,7 @@ Public Class HSTests
         Staff()
         Exec("INSERT INTO HS_tblSalary (PeriodID, EmpRowID, SalaryInsur, SalaryAmt1, SalaryAmt, Allowance, IncomeAmt1, AdvanceAmt, RemainAmt) VALUES ('" & JS_PeriodID &
              "', 'HST1', 5000000, 9000000, 9000000, 500000, 9500000, 2000000, 6000000), ('" & JS_PeriodID & "', 'HST2', 0, 4000000, 4000000, 0, 4000000, 0, 4000000)")
+        Exec("UPDATE HS_tblSalary SET SalaryAmt1S = SalaryAmt1 WHERE EmpRowID LIKE 'HST%'")
     End Sub
 
     ' HS36's Pivot mails each employee his own slip as a PDF, through the company's account (the SMTP stand-in): HST1 at his office
@@ -440,7 +495,7 @@ Public Class HSTests
     <InlineData("HS89", "HST1", "9500000")>
     Public Sub SalaryReports_PrintTheResults(code As String, emp As String, amount As String, Optional payTime As Byte = 1)
         Results()
-        Exec("UPDATE HS_tblSalary SET SalaryAmt1 = 3500000, SalaryAmt2 = 500000 WHERE EmpRowID = 'HST2'")
+        Exec("UPDATE HS_tblSalary SET SalaryAmt1 = 3500000, SalaryAmt1S = 3500000, SalaryAmt2 = 500000, SalaryAmt2S = 500000 WHERE EmpRowID = 'HST2'")
         Dim p = "'" & JS_PeriodID & "'"
         Exec("INSERT INTO HS_tblPayment (MRowID, BranchID, PeriodID, BankObjID) VALUES ('HSTP', 'CN01', " & p & ", 'B')")
         Exec("INSERT INTO HS_tblPaymentDetail (MRowID, EmpRowID, Amount) VALUES ('HSTP', 'HST1', 3000000)")

@@ -66,11 +66,12 @@ BEGIN
     DELETE p FROM HA_tblPayment p WHERE p.MRowID = MRowID;
 END //
 
--- The lines of a batch with the employee's code and name and the bank's name.
+-- The lines of a batch with the employee's code and name, the bank's name and his account there (the latest).
 CREATE PROCEDURE HA_spPaymentDetail_Load(IN MRowID VARCHAR(20), IN IsTemp BOOLEAN)
 BEGIN
     SELECT d.EmpRowID, IFNULL(e.EmpID, '') AS EmpID, IFNULL(e.EmpName, '') AS EmpName, d.PayAmt, d.BankFee, d.BankObjID,
-           IFNULL(o.ObjectName1, '') AS BankObjName, '' AS BankNo, d.Remark
+           IFNULL(o.ObjectName1, '') AS BankObjName,
+           IFNULL((SELECT b.AcctNo FROM HR_tblEmpBank b WHERE b.EmpRowID = d.EmpRowID AND b.BankObjID = d.BankObjID ORDER BY b.Date1 DESC LIMIT 1), '') AS BankNo, d.Remark
       FROM HA_tblPaymentDetail d
       LEFT JOIN HR_tblEmpList e ON e.EmpRowID = d.EmpRowID
       LEFT JOIN CL_tblObjectList o ON o.ObjectID = d.BankObjID
@@ -137,12 +138,13 @@ DELIMITER ;
 DELIMITER //
 
 -- The lines staged under SessionID with the amount of the period's salary results: net pay (SysID HAZ2) or the
--- allowances (HAZ3); an employee with no result gets 0. The staged copy is dropped: the save stages the lines again.
+-- allowances (HAZ3); an employee with no result gets 0; his account at the line's bank. The staged copy is dropped: the save stages the lines again.
 CREATE PROCEDURE HA_spPaymentDetail_Set(IN SessionID VARCHAR(20), IN PeriodID VARCHAR(10), IN SysID VARCHAR(20))
 BEGIN
     SELECT d.EmpRowID, IFNULL(e.EmpID, '') AS EmpID, IFNULL(e.EmpName, '') AS EmpName,
            IFNULL(IF(SysID = 'HAZ3', s.Allowance, s.RemainAmt), 0) AS PayAmt, d.BankFee, d.BankObjID,
-           IFNULL(o.ObjectName1, '') AS BankObjName, '' AS BankNo, d.Remark
+           IFNULL(o.ObjectName1, '') AS BankObjName,
+           IFNULL((SELECT b.AcctNo FROM HR_tblEmpBank b WHERE b.EmpRowID = d.EmpRowID AND b.BankObjID = d.BankObjID ORDER BY b.Date1 DESC LIMIT 1), '') AS BankNo, d.Remark
       FROM HA_tblPaymentDetail d
       LEFT JOIN HR_tblEmpList e ON e.EmpRowID = d.EmpRowID
       LEFT JOIN CL_tblObjectList o ON o.ObjectID = d.BankObjID

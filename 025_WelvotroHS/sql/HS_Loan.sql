@@ -130,7 +130,7 @@ BEGIN
 END //
 
 -- HS82: each employee's balance at the start of PeriodID1, his loans and repayments of the periods PeriodID1..PeriodID2 and what he
--- owes at the end, as z<OutputName>_HS_tmpLoan2.
+-- owes at the end, with the bank he is paid through then, as z<OutputName>_HS_tmpLoan2.
 CREATE PROCEDURE HS_rptLoan(IN SessionID VARCHAR(20), IN PeriodID1 VARCHAR(10), IN PeriodID2 VARCHAR(10), IN DepartID VARCHAR(50), IN EmpID VARCHAR(20),
     IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN UserID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
@@ -142,13 +142,15 @@ BEGIN
     SELECT e.BranchID3 AS BranchID, e.DepartID3 AS DepartID, e.DepartName, e.EmpID, e.EmpName,
            SUM(IF(l.PeriodID < PeriodID1, d.LoanAmt - d.PayAmt, 0)) AS OpenAmt,
            SUM(IF(l.PeriodID >= PeriodID1, d.LoanAmt, 0)) AS LoanAmt, SUM(IF(l.PeriodID >= PeriodID1, d.PayAmt, 0)) AS PayAmt,
-           SUM(d.LoanAmt - d.PayAmt) AS CloseAmt, '' AS ObjectName1, e.JobTitleName1, IFNULL(x.SexName1, '') AS SexName1
+           SUM(d.LoanAmt - d.PayAmt) AS CloseAmt, IFNULL(o.ObjectName1, '') AS ObjectName1, e.JobTitleName1, IFNULL(x.SexName1, '') AS SexName1
       FROM HS_tblLoanDetail d
       JOIN HS_tblLoan l ON l.MRowID = d.MRowID
       JOIN HR_tmpEmp e ON e.EmpRowID = d.EmpRowID
       LEFT JOIN CL_tblSexList x ON x.SexID = e.SexID
+      LEFT JOIN HR_tblEmpBank b ON b.RowID = HS_fnEmpBank(e.EmpRowID, vDate2)
+      LEFT JOIN CL_tblObjectList o ON o.ObjectID = b.BankObjID
      WHERE d.SessionID = '' AND l.PeriodID <= PeriodID2 AND HR_fnEmpIn(SessionID, e.BranchID3, e.DepartID3, e.EmpID, DepartID, EmpID)
-     GROUP BY e.BranchID3, e.DepartID3, e.DepartName, e.EmpID, e.EmpName, e.JobTitleName1, x.SexName1
+     GROUP BY e.BranchID3, e.DepartID3, e.DepartName, e.EmpID, e.EmpName, e.JobTitleName1, x.SexName1, o.ObjectName1
      ORDER BY e.DepartID3, e.EmpID;
     DROP TEMPORARY TABLE IF EXISTS HR_tmpEmp;
     CALL HR_spOutput(OutputName, 'HS_tmpLoan2', IsReturn);

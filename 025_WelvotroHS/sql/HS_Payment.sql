@@ -168,10 +168,11 @@ BEGIN
     CALL HR_spOutput(OutputName, 'HS_prtPayment', FALSE);
 END //
 
--- HS93 (IsAdvance 1) and HS94: a slip per branch of the employees of the departments picked, with what is due to each (an advance of
--- AdvPer % of the basic salary earned up to AdvDate, or HR's advance amount, rounded to 10^AdvDec; or the net pay), replacing the
--- lines that an earlier run wrote for them in the period (a slip left with none goes). IsOS, IsOA, IsOT and IsBSC name the parts of
--- pay that the dialog lets one add.
+-- HS93 (IsAdvance 1) and HS94: a slip per branch of the employees of the departments picked, with what is due to each (or the net pay),
+-- replacing the lines that an earlier run wrote for them in the period (a slip left with none goes). The advance adds the kinds of pay
+-- ticked, earned up to AdvDate: the pay in hours (IsOS: HR's advance amount, else the basic salary's share of the days), outside hours
+-- (IsOA: overtime and night above 100 %), the extra hours at 100 % (IsOT) and the bonus pay (IsBSC: its share of the days), the hours'
+-- pay from the time lines (HS_spHours) as the salary run pays them; all but HR's amount at AdvPer %, rounded to 10^AdvDec.
 CREATE PROCEDURE HS_spPayment_Calc(IN SessionID VARCHAR(20), IN DepartID VARCHAR(50), IN PeriodID VARCHAR(10), IN IsOS BOOLEAN, IN IsOA BOOLEAN,
     IN IsOT BOOLEAN, IN IsBSC BOOLEAN, IN AdvDate DATE, IN AdvPer DECIMAL(18,2), IN AdvDec INT, IN IsAdvance BOOLEAN, IN MenuID VARCHAR(10),
     IN UserID VARCHAR(20))
@@ -181,6 +182,7 @@ BEGIN
     DECLARE vDays INT DEFAULT 1;
     SELECT p.Date1, p.Date2 INTO vDate1, vDate2 FROM AD_tblPeriodList p WHERE p.PeriodID = PeriodID;
     SET vDays = DATEDIFF(vDate2, vDate1) + 1;
+    CALL HS_spHours(vDate1, LEAST(IFNULL(AdvDate, vDate2), vDate2));
     CALL HR_spEmpList_OnDate(vDate2);
     DELETE d FROM HS_tblPaymentDetail d JOIN HS_tblPayment p ON p.MRowID = d.MRowID
      WHERE p.PeriodID = PeriodID AND p.IsAdvance = IFNULL(IsAdvance, FALSE) AND p.Memo2 = CONCAT('Calc:', MenuID)
@@ -191,18 +193,23 @@ BEGIN
     CREATE TEMPORARY TABLE HS_tmpPay AS
     SELECT e.BranchID3 AS BranchID, e.EmpRowID, IFNULL(s.WorkDayO, 0) AS WorkDay1, IFNULL(s.WorkDayB, 0) AS WorkDay2,
            IF(IFNULL(IsAdvance, FALSE),
-              IF(IFNULL(r.AdvanceAmt, 0) > 0, r.AdvanceAmt,
-                 ROUND(IFNULL(r.SalaryBasic, 0) * IFNULL(AdvPer, 100) / 100
-                       * LEAST(GREATEST(DATEDIFF(IFNULL(AdvDate, vDate2), GREATEST(vDate1, IFNULL(e.EnterDate, vDate1))) + 1, 0), vDays) / vDays,
-                       -IFNULL(AdvDec, 0))),
+              IF(IsOS AND IFNULL(r.AdvanceAmt, 0) > 0, r.AdvanceAmt, 0)
+              + ROUND((IF(IsOS AND IFNULL(r.AdvanceAmt, 0) <= 0, IFNULL(r.SalaryBasic, 0), 0) + IF(IsBSC, IFNULL(r.SalaryBonus, 0), 0))
+                      * LEAST(GREATEST(DATEDIFF(IFNULL(AdvDate, vDate2), GREATEST(vDate1, IFNULL(e.EnterDate, vDate1))) + 1, 0), vDays) / vDays
+                      * IFNULL(AdvPer, 100) / 100
+                      + IFNULL(r.SalaryBasic, 0) / IF(r.iDayStd > 0, r.iDayStd, 26) * (IF(IsOA, IFNULL(h.DayTN, 0), 0) + IF(IsOT, IFNULL(h.DayA1, 0), 0))
+                      * IFNULL(AdvPer, 100) / 100, -IFNULL(AdvDec, 0)),
               IFNULL(s.RemainAmt, 0)) AS Amount
       FROM HR_tmpEmp e
       LEFT JOIN HS_tblSalary s ON s.PeriodID = PeriodID AND s.EmpRowID = e.EmpRowID
       LEFT JOIN HR_tblEmpSalary r ON r.RowID = (SELECT r2.RowID FROM HR_tblEmpSalary r2 WHERE r2.EmpRowID = e.EmpRowID AND r2.Date1 <= vDate2
                                                ORDER BY r2.Date1 DESC LIMIT 1)
+      LEFT JOIN (SELECT h1.EmpRowID, SUM(h1.DayA1) AS DayA1, SUM(h1.DayT1 + h1.DayN1) AS DayTN FROM HS_tmpHours h1 GROUP BY h1.EmpRowID) h
+        ON h.EmpRowID = e.EmpRowID
      WHERE HR_fnEmpIn(SessionID, e.BranchID3, e.DepartID3, '', DepartID, '') AND IFNULL(e.EnterDate, vDate1) <= vDate2 AND e.BranchID3 <> ''
        AND NOT EXISTS (SELECT 1 FROM HR_tblEmpQuit q WHERE q.EmpRowID = e.EmpRowID AND q.iPause = 0 AND q.Date1 < vDate1);
     DROP TEMPORARY TABLE IF EXISTS HR_tmpEmp;
+    DROP TEMPORARY TABLE IF EXISTS HS_tmpHours;
     DELETE t FROM HS_tmpPay t WHERE t.Amount <= 0;
     DROP TEMPORARY TABLE IF EXISTS HS_tmpPayB;
     CREATE TEMPORARY TABLE HS_tmpPayB AS SELECT DISTINCT t.BranchID, CAST('' AS CHAR(20)) AS MRowID FROM HS_tmpPay t;

@@ -113,8 +113,7 @@ BEGIN
              WHERE iReport = 2 AND d.SessionID = '' AND p.IsAdvance AND p.PeriodID = PeriodID GROUP BY p.PeriodID, d.EmpRowID) s
       JOIN HR_tmpEmp e ON e.EmpRowID = s.EmpRowID
       LEFT JOIN CL_tblSexList x ON x.SexID = e.SexID
-      LEFT JOIN HR_tblEmpBank b ON b.RowID = (SELECT b2.RowID FROM HR_tblEmpBank b2 WHERE b2.EmpRowID = e.EmpRowID AND b2.Date1 <= vDate2
-                                                AND IFNULL(b2.Date2, vDate2) >= vDate2 ORDER BY b2.Date1 DESC LIMIT 1)
+      LEFT JOIN HR_tblEmpBank b ON b.RowID = HS_fnEmpBank(e.EmpRowID, vDate2)
       LEFT JOIN CL_tblObjectList o ON o.ObjectID = b.BankObjID
      WHERE s.PeriodID = PeriodID AND HR_fnEmpIn(SessionID, e.BranchID3, e.DepartID3, e.EmpID, DepartID, EmpID)
        AND IF(iFilter = 2, b.RowID IS NULL, b.RowID IS NOT NULL AND WM_fnIn(SessionID, 'CLB', b.BankObjID, BankObjID))
@@ -156,6 +155,28 @@ DELIMITER ;
 
 DELIMITER //
 
+-- The time lines (HT_spTimeLines) between the dates by employee, period (HT_fnPeriodID) and shift, in HS_tmpHours: the overtime and night
+-- hours of time work, the normal days (WorkDayO) and, as days' pay (the shift's days / its hours, 8 hours a day where it has none), the paid
+-- leave (OffDay2), the overtime of time work (WorkHourT1) at 100 % (DayA1) and above it at the shift's overtime factor (Factor2 - 1, DayT1),
+-- the night hours at the night factors (Factor3 - 1 for WorkHourN1, DayN1; Factor4 - 1 for the piece work's WorkHourN2, DayN2) and the
+-- piece work's overtime (WorkHourT2) above 100 % (DayT2).
+CREATE PROCEDURE HS_spHours(IN Date1 DATE, IN Date2 DATE)
+BEGIN
+    CALL HT_spTimeLines('', '', '', Date1, Date2);
+    DROP TEMPORARY TABLE IF EXISTS HS_tmpHours;
+    CREATE TEMPORARY TABLE HS_tmpHours AS
+    SELECT l.EmpRowID, HT_fnPeriodID(l.WorkDate) AS PeriodID, l.ShiftID, SUM(l.WorkHourT1) AS WorkHourT1, SUM(l.WorkHourN1) AS WorkHourN1,
+           SUM(l.WorkDayO) AS WorkDayO, SUM(IF(l.ShiftHour = 0, 0, l.OffHour2 / l.ShiftHour * l.ShiftWork)) AS OffDay2, SUM(l.WorkHourT1 * l.DayH) AS DayA1,
+           SUM(l.WorkHourT1 * l.DayH * GREATEST(l.Factor2 - 1, 0)) AS DayT1, SUM(l.WorkHourN1 * l.DayH * GREATEST(l.Factor3 - 1, 0)) AS DayN1,
+           SUM(l.WorkHourT2 * l.DayH * GREATEST(l.Factor2 - 1, 0)) AS DayT2, SUM(l.WorkHourN2 * l.DayH * GREATEST(l.Factor4 - 1, 0)) AS DayN2
+      FROM (SELECT t.*, IF(t.ShiftHour > 0 AND t.ShiftWork > 0, t.ShiftWork / t.ShiftHour, 1 / 8) AS DayH, IFNULL(f.Factor2, 0) AS Factor2,
+                   IFNULL(f.Factor3, 0) AS Factor3, IFNULL(f.Factor4, 0) AS Factor4
+              FROM HT_tmpLine t LEFT JOIN HT_tblShiftList f ON f.ShiftID = t.ShiftID) l
+     GROUP BY l.EmpRowID, HT_fnPeriodID(l.WorkDate), l.ShiftID;
+    DROP TEMPORARY TABLE IF EXISTS HT_tmpLine;
+    DROP TEMPORARY TABLE IF EXISTS HT_tmpEmp;
+END //
+
 -- HS98/HS99 (and HA's HA_frmMaster2_Calc): each employee of the branch, departments and employee picked who works in the period gets
 -- his results for it, replacing those of an earlier run (the allowance run's Allowance stays). From HR: the salary record in force at
 -- the period's end (basic, insurance and bonus pay, standard days iDayStd, 26 when none, the insurance and tax flags and the PIT table),
@@ -163,12 +184,10 @@ DELIMITER //
 -- from HI's setup the employee's shares of the insurance, on the insurance pay up to each cap; from HS's own slips the advances paid
 -- and the loan repayments of the period; from HT the piece pay SalaryAmt2S, the period's pieces (HT_spItemLines) each at its rate for the
 -- employee (HT_fnItemPrice, by which HT92's check HT_spViewCheck22 finds the pieces left unpriced), and from HT's time lines
--- (HT_spTimeLines) the paid leave days OffDay2, whose share of the days' pay is SalaryAmt1O (the rest SalaryAmt1S), and the hours beyond
--- the days' pay at the hour's pay (basic pay / standard days * the shift's days / its hours, 8 hours a day where it has none): overtime of
--- time work (WorkHourT1) at 100 % (SalaryAmt1A) and above it at the shift's overtime factor (Factor2 - 1, SalaryAmt1T), night hours at
--- the night factors (Factor3 - 1 for WorkHourN1, SalaryAmt1N; Factor4 - 1 for the piece work's WorkHourN2, SalaryAmt2N), the piece
--- work's overtime above 100 % (SalaryAmt2T; its 100 % its pieces pay). Net pay RemainAmt = income - insurance - union fee - income tax
--- - advances.
+-- (HS_spHours) the paid leave days OffDay2, whose share of the days' pay is SalaryAmt1O (the rest SalaryAmt1S), and the hours beyond
+-- the days' pay at the hour's pay (basic pay / standard days * HS_spHours' days an hour): overtime of time work at 100 % (SalaryAmt1A)
+-- and above it (SalaryAmt1T), night hours (SalaryAmt1N; the piece work's SalaryAmt2N), the piece work's overtime above 100 % (SalaryAmt2T;
+-- its 100 % its pieces pay). Net pay RemainAmt = income - insurance - union fee - income tax - advances.
 CREATE PROCEDURE HS_spMaster_Calc(IN SessionID VARCHAR(20), IN BranchID VARCHAR(10), IN DepartID VARCHAR(50), IN PeriodID VARCHAR(10),
     IN EmpID VARCHAR(20), IN UserID VARCHAR(20))
 BEGIN
@@ -198,25 +217,15 @@ BEGIN
         ADD BonusAmt DECIMAL(18,2) NOT NULL DEFAULT 0, ADD InsurAmt DECIMAL(18,2) NOT NULL DEFAULT 0, ADD UnionAmt DECIMAL(18,2) NOT NULL DEFAULT 0,
         ADD AdvanceAmt DECIMAL(18,2) NOT NULL DEFAULT 0, ADD SalaryAmt2 DECIMAL(18,2) NOT NULL DEFAULT 0;
     CALL HT_spItemLines('', '', '', vDate1, vDate2);
-    UPDATE HS_tmpCalc c SET c.SalaryAmt2 = (SELECT IFNULL(ROUND(SUM(l.QtyUM * IFNULL(HT_fnItemPrice(PeriodID, l.EmpRowID, l.ItemID, l.SeriesID, l.StepID), 0)), 0), 0)
+    UPDATE HS_tmpCalc c SET c.SalaryAmt2 = (SELECT IFNULL(ROUND(SUM(l.QtyUM * IFNULL(HT_fnItemPrice(PeriodID, l.EmpRowID, l.ItemID, l.SeriesID, l.StepID, 1), 0)), 0), 0)
         FROM HT_tmpItemLine l WHERE l.EmpRowID = c.EmpRowID);
     DROP TEMPORARY TABLE IF EXISTS HT_tmpItemLine;
-    CALL HT_spTimeLines('', '', '', vDate1, vDate2);
-    DROP TEMPORARY TABLE IF EXISTS HS_tmpHours;
-    CREATE TEMPORARY TABLE HS_tmpHours AS
-    SELECT l.EmpRowID, SUM(IF(l.ShiftHour = 0, 0, l.OffHour2 / l.ShiftHour * l.ShiftWork)) AS OffDay2, SUM(l.WorkHourT1 * l.DayH) AS DayA1,
-           SUM(l.WorkHourT1 * l.DayH * GREATEST(l.Factor2 - 1, 0)) AS DayT1, SUM(l.WorkHourN1 * l.DayH * GREATEST(l.Factor3 - 1, 0)) AS DayN1,
-           SUM(l.WorkHourT2 * l.DayH * GREATEST(l.Factor2 - 1, 0)) AS DayT2, SUM(l.WorkHourN2 * l.DayH * GREATEST(l.Factor4 - 1, 0)) AS DayN2
-      FROM (SELECT t.*, IF(t.ShiftHour > 0 AND t.ShiftWork > 0, t.ShiftWork / t.ShiftHour, 1 / 8) AS DayH, IFNULL(f.Factor2, 0) AS Factor2,
-                   IFNULL(f.Factor3, 0) AS Factor3, IFNULL(f.Factor4, 0) AS Factor4
-              FROM HT_tmpLine t LEFT JOIN HT_tblShiftList f ON f.ShiftID = t.ShiftID) l
-     GROUP BY l.EmpRowID;
-    DROP TEMPORARY TABLE IF EXISTS HT_tmpLine;
-    DROP TEMPORARY TABLE IF EXISTS HT_tmpEmp;
+    CALL HS_spHours(vDate1, vDate2);
     ALTER TABLE HS_tmpCalc ADD OffDay2 DECIMAL(18,2) NOT NULL DEFAULT 0, ADD SalaryAmt1O DECIMAL(18,2) NOT NULL DEFAULT 0,
         ADD SalaryAmt1A DECIMAL(18,2) NOT NULL DEFAULT 0, ADD SalaryAmt1T DECIMAL(18,2) NOT NULL DEFAULT 0, ADD SalaryAmt1N DECIMAL(18,2) NOT NULL DEFAULT 0,
         ADD SalaryAmt2T DECIMAL(18,2) NOT NULL DEFAULT 0, ADD SalaryAmt2N DECIMAL(18,2) NOT NULL DEFAULT 0;
-    UPDATE HS_tmpCalc c JOIN HS_tmpHours h ON h.EmpRowID = c.EmpRowID
+    UPDATE HS_tmpCalc c JOIN (SELECT h1.EmpRowID, SUM(h1.OffDay2) AS OffDay2, SUM(h1.DayA1) AS DayA1, SUM(h1.DayT1) AS DayT1, SUM(h1.DayN1) AS DayN1,
+                                     SUM(h1.DayT2) AS DayT2, SUM(h1.DayN2) AS DayN2 FROM HS_tmpHours h1 GROUP BY h1.EmpRowID) h ON h.EmpRowID = c.EmpRowID
        SET c.OffDay2 = ROUND(h.OffDay2, 2), c.SalaryAmt1A = ROUND(c.SalaryBasic * h.DayA1 / c.DayStd, 0),
            c.SalaryAmt1T = ROUND(c.SalaryBasic * h.DayT1 / c.DayStd, 0), c.SalaryAmt1N = ROUND(c.SalaryBasic * h.DayN1 / c.DayStd, 0),
            c.SalaryAmt2T = ROUND(c.SalaryBasic * h.DayT2 / c.DayStd, 0), c.SalaryAmt2N = ROUND(c.SalaryBasic * h.DayN2 / c.DayStd, 0);

@@ -586,11 +586,12 @@ BEGIN
 END //
 
 -- The rate of a piece of the period for an employee (NULL when none): the latest rate sheet (HTP) in force with its item, series and step,
--- a sheet whose staff names the employee before one that names no staff, and none whose staff leaves him out. HS's pay run prices by it.
-CREATE FUNCTION HT_fnItemPrice(pPeriodID VARCHAR(10), pEmpRowID VARCHAR(20), pItemID VARCHAR(50), pSeriesID VARCHAR(50), pStepID VARCHAR(50))
-    RETURNS DECIMAL(18,4) READS SQL DATA
+-- a sheet whose staff names the employee before one that names no staff, and none whose staff leaves him out: its price pPrice (1 to 3).
+-- HS's pay run prices by Price1.
+CREATE FUNCTION HT_fnItemPrice(pPeriodID VARCHAR(10), pEmpRowID VARCHAR(20), pItemID VARCHAR(50), pSeriesID VARCHAR(50), pStepID VARCHAR(50),
+    pPrice TINYINT) RETURNS DECIMAL(18,4) READS SQL DATA
 BEGIN
-    RETURN (SELECT x.Price1 FROM HT_tblItem p JOIN HT_tblItemDetail x ON x.MRowID = p.MRowID
+    RETURN (SELECT CASE pPrice WHEN 2 THEN x.Price2 WHEN 3 THEN x.Price3 ELSE x.Price1 END FROM HT_tblItem p JOIN HT_tblItemDetail x ON x.MRowID = p.MRowID
               LEFT JOIN HT_tblItemEmp m ON m.MRowID = p.MRowID AND m.EmpRowID = pEmpRowID
              WHERE p.MenuID = 'HTP' AND x.ItemID = pItemID AND x.SeriesID = pSeriesID AND x.StepID = pStepID
                AND (m.EmpRowID IS NOT NULL OR NOT EXISTS (SELECT 1 FROM HT_tblItemEmp n WHERE n.MRowID = p.MRowID))
@@ -606,7 +607,7 @@ BEGIN
     CALL HT_spItemLines('', '', '', vDate1, vDate2);
     SELECT DISTINCT l.EmpID, l.EmpName, l.SeriesID, l.SeriesName1, l.ItemID, l.ItemName1, l.StepID, l.UMID
       FROM HT_tmpItemLine l
-     WHERE HT_fnItemPrice(PeriodID, l.EmpRowID, l.ItemID, l.SeriesID, l.StepID) IS NULL
+     WHERE HT_fnItemPrice(PeriodID, l.EmpRowID, l.ItemID, l.SeriesID, l.StepID, 1) IS NULL
      ORDER BY l.EmpID, l.SeriesID, l.ItemID;
     DROP TEMPORARY TABLE IF EXISTS HT_tmpItemLine;
 END //

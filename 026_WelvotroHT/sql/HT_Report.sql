@@ -38,8 +38,9 @@ BEGIN
            IF(l.OffHour1 + l.OffHour2 > 0, 0, l.WorkHour1 - l.WorkHourT1) AS WorkHour1S, l.WorkHourT1 AS WorkHour1T, l.WorkHourN1 AS WorkHour1N1, CAST(0 AS DECIMAL(18,2)) AS WorkHour1N2,
            IF(l.OffHour1 + l.OffHour2 > 0, 0, l.WorkHour2 - l.WorkHourT2) AS WorkHour2S, l.WorkHourT2 AS WorkHour2T, l.WorkHourN2 AS WorkHour2N1, CAST(0 AS DECIMAL(18,2)) AS WorkHour2N2,
            ROUND(IF(l.ShiftHour = 0, 0, l.OffHour1 / l.ShiftHour * l.ShiftWork), 4) AS OffDay1, ROUND(IF(l.ShiftHour = 0, 0, l.OffHour2 / l.ShiftHour * l.ShiftWork), 4) AS OffDay2,
-           l.WorkDayO, l.WorkDayB, IFNULL(x.CodeName1, t.SexID) AS SexName1, t.JobTitleName1, '' AS ObjectName1, l.MenuID, l.MRowID
+           l.WorkDayO, l.WorkDayB, IFNULL(x.CodeName1, t.SexID) AS SexName1, t.JobTitleName1, IFNULL(o.ObjectName1, '') AS ObjectName1, l.MenuID, l.MRowID
       FROM HT_tmpEmp t LEFT JOIN HT_tmpLine l ON l.EmpRowID = t.EmpRowID LEFT JOIN AP_tblSystemList x ON x.FilterID = 'SexID' AND x.CodeID = t.SexID
+      LEFT JOIN HR_tblEmpBank b ON b.RowID = HS_fnEmpBank(t.EmpRowID, Date2) LEFT JOIN CL_tblObjectList o ON o.ObjectID = b.BankObjID
      WHERE HT_fnIn(SessionID, 'CLHJ', t.JobTitleID3, JobTitleID) AND (l.EmpRowID IS NOT NULL OR IsAbsent)
        AND (l.EmpRowID IS NULL OR IsAllShift OR IsAll OR NOT ((l.MenuID = 'HTA' OR l.iShift > 1) AND l.iSalary1 = 0))
      ORDER BY t.EmpID, l.WorkDate, l.ShiftID;
@@ -128,7 +129,7 @@ BEGIN
            IFNULL((SELECT SUM(o.OverHour) FROM HT_tblTimeOverDetail o WHERE o.EmpRowID = t.EmpRowID AND o.MRowID <> '' AND o.WorkDate BETWEEN Date1 AND Date2), 0),
            IFNULL(UserID, '')
       FROM HT_tmpEmp t LEFT JOIN HT_tmpLine l ON l.EmpRowID = t.EmpRowID
-     WHERE HT_fnIn(SessionID, 'ADB', t.BranchID3, BranchID)
+     WHERE CZ_fnBranch(SessionID, 'ADB', t.BranchID3)
      GROUP BY t.EmpRowID;
     DROP TEMPORARY TABLE IF EXISTS HT_tmpLine;
     DROP TEMPORARY TABLE IF EXISTS HT_tmpEmp;

@@ -1,4 +1,4 @@
--- Start-up rows: the find bars of HT's sheets, shift list and clock screens, and HT's system lists (HTA1 the parts of a shift off, TimeID the
+-- Start-up rows: the find bars of HT's sheets, shift list, clock, conversion ratio and leave adjustment screens, and HT's system lists (HTA1 the parts of a shift off, TimeID the
 -- kinds of hours, OverID the kinds of overtime; the kinds KindID are YP's list).
 INSERT INTO AP_tblFindBar (FindID, DataFind, DataField, DataType, DataCaption1, DataCaption2, DataFunc, iRow) VALUES
 ('HTV', 'H.PeriodID', 'PeriodID', 4, N'Kỳ', 'Period', 'Like', 1),
@@ -59,6 +59,13 @@ INSERT INTO AP_tblFindBar (FindID, DataFind, DataField, DataType, DataCaption1, 
 ('HTP', 'H.PeriodID1', 'PeriodID1', 4, N'Từ kỳ', 'Period', 'Like', 1),
 ('HTP', 'H.Memo1', 'Memo1', 4, N'Diễn giải', 'Memo', 'Like', 2),
 ('HTP', 'H.MRowID', 'MRowID', 4, N'Mã phiếu', 'Key', '=', 3),
+('HTCS', 'SeriesID1', 'SeriesID1', 4, N'Dòng hàng', 'Series', 'Like', 1),
+('HTCS', 'SeriesName1', 'SeriesName1', 4, N'Tên dòng hàng', 'Name', 'Like', 2),
+('HTCI', 'ItemID1', 'ItemID1', 4, N'Mặt hàng', 'Item', 'Like', 1),
+('HTCI', 'ItemName1', 'ItemName1', 4, N'Tên hàng', 'Name', 'Like', 2),
+('HT58', 'EmpID', 'EmpID', 4, N'Mã NV', 'Employee', 'Like', 1),
+('HT58', 'EmpName', 'EmpName', 4, N'Họ tên', 'Name', 'Like', 2),
+('HT58', 'YearID', 'YearID', 4, N'Năm', 'Year', '=', 3),
 ('HTW', 'H.Date2', 'Date2', 3, N'Đến ngày', 'To date', '>=', 6);
 INSERT IGNORE INTO AP_tblSystemList (FilterID, CodeID, CodeName1, CodeName2, iRow) VALUES
 ('HTA1', '1DC', N'Nghỉ nửa ca đầu', N'Nghỉ nửa ca đầu', 1),
