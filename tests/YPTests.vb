@@ -250,7 +250,7 @@ Public Class YPTests
                 Session.Enter(f, "nudQtyUM3", 40D)
                 Session.Press(f, "btnSave")
             End Sub)
-        Assert.Equal(2285D, CDec(Value("SELECT w.SalaQty1 FROM YP_tblDailyWork w JOIN YP_tblDailyList d ON d.MRowID = w.MRowID WHERE d.TransID = 'YPW' AND d.DepartID = 'YPD1'")))
+        Assert.Equal({"2285", "YPTMOFW"}, {"w.SalaQty1", "w.MOfRowID"}.Select(Function(c) String.Format("{0:0.##}", Value("SELECT " & c & " FROM YP_tblDailyWork w JOIN YP_tblDailyList d ON d.MRowID = w.MRowID WHERE d.TransID = 'YPW' AND d.DepartID = 'YPD1'"))))
         WageRun("YPW9")
         Assert.Equal({28562.5D, 28562.5D}, {"YPER1", "YPER2"}.Select(Function(e) CDec(Value("SELECT SUM(SalaAmt) FROM YP_tblWageCalc WHERE TransID = 'YPW' AND EmpRowID = '" & e & "'"))))
         For Each code In {"YPW32", "YPW31"}
@@ -688,6 +688,20 @@ Public Class YPTests
         Assert.Equal({"1000 700", "400 400"}, rows("YPC41", "dgbGrid", "").Select(Function(r) CDec(r("QtyOrder")).ToString("0") & " " & CDec(r("QtyOwed")).ToString("0")).OrderBy(Function(x) x))
         Assert.Equal(1520D, CDec(rows("YPW61", "dgbDetail", "").Single(Function(r) CStr(r("StageID")) = "YPW")("QtyDone")))
         Assert.Equal(1600D, CDec(rows("YPW63", "dgbList", "2D").Single()("QtySche")))
+    End Sub
+
+    ' YPW61: each row of the order grid shows its order and item beside the quantity that today's weaving plan puts on it.
+    <Fact>
+    Public Sub PlanReport_ShowsTheOrderAndItemBesideTheDays()
+        Orders()
+        Schedule("YPW", "YPTMOF1")
+        Dim screen = Session.Open("YPW61")
+        Session.Press(Session.Find(Of Control)(screen, "JS_PrintBar1"), "btnGrid")
+        Dim view = Session.Find(Of GridView)(screen, "dgbDetail")
+        Dim row = Enumerable.Range(0, view.RowCount).Single(Function(i) CStr(view.GetRowCellValue(i, "OrderID")) = "YPMO1")
+        Dim cols = {"OrderID", "ItemID", JS_Date2Col(Today)}.Select(Function(c) view.Columns(c)).ToList()
+        Assert.All(cols, Sub(c) Assert.True(c.Visible))
+        Assert.Equal({"YPMO1", "YPITEM", "100"}, cols.Select(Function(c) String.Format("{0:0.##}", view.GetRowCellValue(row, c))))
     End Sub
 
     ''' <summary>Today's night shift of department YPD2 on every line: a daily report with machine YPMAC1's line of YPITEM and worker YPE1, a schedule line

@@ -82,7 +82,9 @@ DELIMITER //
 
 CREATE PROCEDURE SS_spIdentityList_Find(IN `Where` TEXT)
 BEGIN
-    SET @SS_sql = CONCAT('SELECT L.* FROM SS_vwIdentityList L ', IFNULL(`Where`, ''), ' ORDER BY L.IdentityID DESC');
+    -- With the sales order of the label (SORowID), which IM79's double-click reads as OrderID.
+    SET @SS_sql = CONCAT('SELECT * FROM (SELECT v.*, IFNULL(o.OrderID, '''') AS OrderID FROM SS_vwIdentityList v ',
+                         'LEFT JOIN SM_tblOrder o ON o.MRowID = v.SORowID) L ', IFNULL(`Where`, ''), ' ORDER BY L.IdentityID DESC');
     PREPARE SS_stmt FROM @SS_sql;
     EXECUTE SS_stmt;
     DEALLOCATE PREPARE SS_stmt;

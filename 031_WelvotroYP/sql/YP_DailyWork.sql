@@ -517,6 +517,13 @@ CREATE PROCEDURE YP_spDailyWorkWeave_Save(IN SessionID VARCHAR(20), IN MRowID VA
 IN ProdLineID VARCHAR(10),
     IN MachineID VARCHAR(25), IN ShiftSub VARCHAR(5), IN CreatorID VARCHAR(20), IN MenuID VARCHAR(20))
 BEGIN
+    -- The weaving lines come without their order line: each keeps its saved (or weighed) line's, or a new line the one the
+    -- shift's schedule holds for its machine, as YP_spDailyWork_Load gave it.
+    UPDATE YP_tmpDailyWork t
+       SET t.MOfRowID = IFNULL((SELECT w.MOfRowID FROM YP_tblDailyWork w WHERE w.RowID = t.RowID),
+                        IFNULL((SELECT s.MOfRowID FROM YP_tblDailySche s WHERE s.MRowID = MRowID AND s.MachineID = t.MachineID
+                                 ORDER BY s.Time1 LIMIT 1), ''))
+     WHERE t.SessionID = SessionID;
     CALL YP_spDailyWork_Save(SessionID, MRowID, ModelID, ProdLineID, MachineID, ShiftSub, CreatorID, MenuID);
 END //
 CREATE PROCEDURE YP_spDailyWorkWeave_Del(IN SessionID VARCHAR(20), IN MRowID VARCHAR(20), IN ModelID VARCHAR(25),

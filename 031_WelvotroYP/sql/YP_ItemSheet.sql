@@ -81,7 +81,7 @@ END //
 CREATE PROCEDURE YP_spItemSheetDetail_Load(IN MRowID VARCHAR(20), IN IsTemp BOOLEAN)
 BEGIN
     SELECT d.RowID, d.MRowID, d.ModelID, IFNULL(m.ModelName1, '') AS ModelName1, d.ProdLineID, IFNULL(p.ProdLineName1, '') AS ProdLineName1,
-           d.MachineID, IFNULL(c.MachineName1, '') AS MachineName1, d.SOID, d.SeriesID, '' AS SeriesName1, d.ItemID,
+           d.MachineID, IFNULL(c.MachineName1, '') AS MachineName1, d.SOID, d.SeriesID, IFNULL(r.SeriesName1, '') AS SeriesName1, d.ItemID,
            IFNULL(i.ItemName1, '') AS ItemName1, d.StepID, IFNULL(s.StepName1, '') AS StepName1, d.SalaUMID, d.SalaHour, d.SalaQty,
            d.SalaRate, d.PrevProdID, d.Remark, d.T01, d.T02, d.T21, d.T24, d.L01, d.L04,
 d.EmpRow01ID, YP_fnEmpID(d.EmpRow01ID) AS Emp01ID,
@@ -111,6 +111,7 @@ t.EmpRow01ID, t.EmpRow02ID, t.EmpRow03ID, t.EmpRow04ID, t.EmpRow05ID, t.EmpRow06
       LEFT JOIN EM_tblModel m ON m.ModelID = d.ModelID
       LEFT JOIN EM_tblProdLine p ON p.ProdLineID = d.ProdLineID
       LEFT JOIN EM_tblMachine c ON c.MachineID = d.MachineID
+      LEFT JOIN CL_tblItemSeries r ON r.SeriesID = d.SeriesID
       LEFT JOIN CL_tblItemList i ON i.ItemID = d.ItemID
       LEFT JOIN CL_tblPMStep s ON s.StepID = d.StepID
      ORDER BY d.ModelID, d.ProdLineID, d.MachineID, d.ItemID, d.RowID;

@@ -62,7 +62,7 @@ END //
 CREATE PROCEDURE YP_spWagePriceItem_Load(IN MRowID VARCHAR(20), IN IsTemp BOOLEAN)
 BEGIN
     SELECT d.RowID, d.MRowID, d.ModelID, IFNULL(m.ModelName1, '') AS ModelName1, d.ProdLineID, IFNULL(p.ProdLineName1, '') AS ProdLineName1,
-           d.MachineID, IFNULL(c.MachineName1, '') AS MachineName1, d.MacEmp, d.KindID, d.SeriesID, '' AS SeriesName1, d.ItemID,
+           d.MachineID, IFNULL(c.MachineName1, '') AS MachineName1, d.MacEmp, d.KindID, d.SeriesID, IFNULL(r.SeriesName1, '') AS SeriesName1, d.ItemID,
            IFNULL(i.ItemName1, '') AS ItemName1, d.StepID, IFNULL(s.StepName1, '') AS StepName1, d.UMID, d.ShiftAvg, d.PriceStd,
            d.PriceRate, d.PriceOver, d.PriceDff, d.Price11, d.Price12, d.Price21, d.Price22
       FROM (SELECT t.RowID, t.MRowID, t.ModelID, t.ProdLineID, t.MachineID, t.MacEmp, t.KindID, t.SeriesID, t.ItemID, t.StepID, t.UMID,
@@ -75,6 +75,7 @@ BEGIN
       LEFT JOIN EM_tblModel m ON m.ModelID = d.ModelID
       LEFT JOIN EM_tblProdLine p ON p.ProdLineID = d.ProdLineID
       LEFT JOIN EM_tblMachine c ON c.MachineID = d.MachineID
+      LEFT JOIN CL_tblItemSeries r ON r.SeriesID = d.SeriesID
       LEFT JOIN CL_tblItemList i ON i.ItemID = d.ItemID
       LEFT JOIN CL_tblPMStep s ON s.StepID = d.StepID
      ORDER BY d.ModelID, d.ProdLineID, d.MachineID, d.ItemID, d.StepID;

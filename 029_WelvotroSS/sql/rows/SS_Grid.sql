@@ -1,7 +1,7 @@
 -- Start-up rows: the grid layouts (AP_tblGridList, AP_tblGridColu) of the scale screen that the entry screens' F12 opens
 -- (SS_frmScaleItem, menu id SBS): the items found to weigh (SBSI) and the session's weighings (SBSS); the packing list's packages (PKL1);
 -- the label-issuing screen's order lines and the labels issued in its session (SS_frmIdentityWget, menu id SSW: SSWI, SSWS)
--- and the daily list it opens (SS_frmDailyList, SSWD).
+-- and the daily list it opens (SS_frmDailyList, SSWD); the containers' and the labels' lists (SSCN, IM79).
 INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly) VALUES
 ('SBSI', 'Cân: mặt hàng', 1),
 ('SBSS', 'Cân: các lần cân', 1),
@@ -66,3 +66,36 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('PKL1', 'KgNet', 'KgNet', N'T.lg tịnh', 80, 2, 0, 'N2', 5, 1, 1),
 ('PKL1', 'QtyUM1', 'QtyUM1', N'Số lượng 1', 80, 2, 0, 'N2', 6, 1, 1),
 ('PKL1', 'QtyUM2', 'QtyUM2', N'Số lượng 2', 80, 2, 0, 'N2', 7, 1, 1);
+
+-- The list screens with a tick column, which stops the grid building columns from its data: the containers (SSCN) and the
+-- labels (IM79, banded).
+INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly) VALUES ('SSCN', N'Danh sách mã cont', 1), ('IM79', N'Danh sách tem', 1);
+
+INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex, IsVisible, IsSum) VALUES
+('SSCN', 'ContNo', 'ContNo', N'Số cont', 110, 4, 0, '', 1, 1, 0),
+('SSCN', 'ContType', 'ContType', N'Loại cont', 80, 4, 0, '', 2, 1, 0),
+('SSCN', 'ObjectID', 'ObjectID', N'Khách hàng', 90, 4, 0, '', 3, 1, 0),
+('SSCN', 'ObjectName1', 'ObjectName1', N'Tên khách hàng', 200, 4, 0, '', 4, 1, 0),
+('SSCN', 'PortID', 'PortID', N'Cảng', 70, 4, 0, '', 5, 1, 0),
+('SSCN', 'PortName1', 'PortName1', N'Tên cảng', 150, 4, 0, '', 6, 1, 0),
+('SSCN', 'ExportDate', 'ExportDate', N'Ngày xuất', 90, 3, 0, '', 7, 1, 0),
+('SSCN', 'IsClosed', 'IsClosed', N'Đã đóng', 60, 1, 5, '', 8, 1, 0),
+('IM79', 'IdentityID', 'IdentityID', N'Mã tem', 110, 4, 0, '', 1, 1, 0),
+('IM79', 'TransID', 'TransID', N'Nghiệp vụ', 60, 4, 0, '', 2, 1, 0),
+('IM79', 'WorkDate', 'WorkDate', N'Ngày SX', 90, 3, 0, '', 3, 1, 0),
+('IM79', 'ShiftSub', 'ShiftSub', N'Ca', 50, 4, 0, '', 4, 1, 0),
+('IM79', 'OrderID', 'OrderID', N'Đơn hàng', 100, 4, 0, '', 5, 1, 0),
+('IM79', 'ObjectID', 'ObjectID', N'Khách hàng', 90, 4, 0, '', 6, 1, 0),
+('IM79', 'ObjectName1', 'ObjectName1', N'Tên khách hàng', 180, 4, 0, '', 7, 1, 0),
+('IM79', 'MachineID', 'MachineID', N'Máy', 70, 4, 0, '', 8, 1, 0),
+('IM79', 'ItemID', 'ItemID', N'Mã hàng', 100, 4, 0, '', 9, 1, 0),
+('IM79', 'ItemName1', 'ItemName1', N'Tên hàng', 200, 4, 0, '', 10, 1, 0),
+('IM79', 'StoreID', 'StoreID', N'Kho', 70, 4, 0, '', 11, 1, 0),
+('IM79', 'LocalID', 'LocalID', N'Vị trí', 70, 4, 0, '', 12, 1, 0),
+('IM79', 'KgGross', 'KgGross', N'T.lg cân', 80, 2, 0, 'N2', 13, 1, 1),
+('IM79', 'KgNet', 'KgNet', N'T.lg tịnh', 80, 2, 0, 'N2', 14, 1, 1),
+('IM79', 'QtyUM1', 'QtyUM1', N'Số lượng 1', 80, 2, 0, 'N2', 15, 1, 1),
+('IM79', 'QtyUM2', 'QtyUM2', N'Số lượng 2', 80, 2, 0, 'N2', 16, 1, 1),
+('IM79', 'QtyUM3', 'QtyUM3', N'Số lượng 3', 80, 2, 0, 'N2', 17, 1, 1),
+('IM79', 'ContNo', 'ContNo', N'Số cont', 100, 4, 0, '', 18, 1, 0),
+('IM79', 'CreatorID', 'CreatorID', N'Người tạo', 80, 4, 0, '', 19, 1, 0);

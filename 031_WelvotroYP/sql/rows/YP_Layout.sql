@@ -3,7 +3,7 @@
 -- 'Name:Editor:Type' (1 integer, 2 decimal, 3 date, 4 text); editable columns are those with an editor; the captions by name.
 -- GridIDs: the daily reports by menu code (YP?W) with their workers (YPW?E), the wage price sheets (YPP, YPPI items,
 -- YPPE workers), the other work sheets (YPO list, YPOD/YPLD/YPGD lines, YPGE workers), the delivery orders (YPVR),
--- the shift schedule (YPI, YPB, YPA), the wage calculation (YPX9).
+-- the shift schedule (YPI, YPB, YPA), the wage calculation (YPX9), the reports with day columns (YP611, YP612, YPZ81).
 DELIMITER //
 CREATE PROCEDURE YP_spRowsGrid(IN GridID VARCHAR(50), IN GridName VARCHAR(200), IN IsReadOnly BOOLEAN, IN Cols TEXT)
 BEGIN
@@ -44,6 +44,9 @@ BEGIN
                  WHEN 'Emp16ID' THEN N'NV 16' WHEN 'Emp17ID' THEN N'NV 17' WHEN 'Emp18ID' THEN N'NV 18' WHEN 'Emp19ID' THEN N'NV 19'
                  WHEN 'Emp20ID' THEN N'NV 20'
                  WHEN 'QtyUM1SS' THEN N'SL đầu ca (1)' WHEN 'QtyUM2SS' THEN N'SL đầu ca (2)' WHEN 'QtyUM1EB' THEN N'SL cuối ca (1)' WHEN 'QtyUM2EB' THEN N'SL cuối ca (2)'
+                 WHEN 'StageID' THEN N'Công đoạn' WHEN 'ObjectID' THEN N'Khách hàng' WHEN 'ObjectName1' THEN N'Tên khách hàng' WHEN 'SOID' THEN N'Đơn bán'
+                 WHEN 'OrderID' THEN N'Lệnh SX' WHEN 'QtyOrder' THEN N'SL đặt' WHEN 'QtySche' THEN N'SL kế hoạch' WHEN 'QtyDone' THEN N'SL đã làm'
+                 WHEN 'QtyLeft' THEN N'SL còn' WHEN 'ShiftSub' THEN N'Ca'
                  ELSE nm END,
                 IF(ty = 4, 110, 80), ty, ed, IF(ty = 2, 'N2', ''), i, IF(nm IN ('RowID', 'MRowID', 'EmpRowID'), 0, 1),
                 IF(ty = 2, 1, 0), IF(ed IN (0, 5), 0, 1));
@@ -85,5 +88,10 @@ CALL YP_spRowsGrid('YPB', N'Tồn lệnh sản xuất', 1, 'ItemID,ItemName1,Qty
 CALL YP_spRowsGrid('YPA', N'Thêm lịch sản xuất', 0, 'MachineID,MachineName1,ItemID,ItemName1,QtyUM1:1,QtyUM2:1,RowID');
 CALL YP_spRowsGrid('YPERR', N'Lịch trùng', 1, 'MachineID,MachineName1,ItemID,ItemName1,Time1,Time2,QtyUM1:0:2');
 CALL YP_spRowsGrid('YPX9', N'Tính lương', 1, 'EmpID,EmpName,SalaAmt:0:2');
+-- The reports with a column a day (YP_rpt61General, YP_rpt81General add the days after these): what waits for the next stage by
+-- stage (YP611) and by order line (YP612), and every line's production (YPZ81).
+CALL YP_spRowsGrid('YP611', N'Hàng chờ công đoạn sau: theo công đoạn', 1, 'StageID,QtySche:0:2,QtyDone:0:2,QtyLeft:0:2');
+CALL YP_spRowsGrid('YP612', N'Hàng chờ công đoạn sau: theo lệnh', 1, 'ObjectID,ObjectName1,SOID,OrderID,StageID,ItemID,ItemName1,QtyOrder:0:2,QtySche:0:2,QtyDone:0:2,QtyLeft:0:2');
+CALL YP_spRowsGrid('YPZ81', N'Báo cáo sản xuất tổng hợp', 1, 'DepartID,DepartName,ShiftSub,MachineID,MachineName1,ItemID,ItemName1,StepID,UMID1,QtyUM1IV:0:2');
 
 DROP PROCEDURE YP_spRowsGrid;
