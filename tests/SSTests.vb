@@ -298,6 +298,8 @@ Public Class SSTests
             Exec("INSERT IGNORE INTO HR_tblEmpList (EmpRowID, EmpID, EmpName) VALUES ('T9SER1', 'T9SE1', 'Công nhân cân thử')")
             Call New CL.HR_slkEmp2List().DataGet()
             Dim group = Session.Find(Of DevExpress.XtraEditors.GroupControl)(screen, "grbList")
+            ' Found by its truck (typed in the find bar in place of the default "not weighed out yet"), the ticket weighed out is read again.
+            Session.Find(Of GridView)(Session.Find(Of JS_FindBar)(screen, "JS_FindBar1"), "dgvList").SetRowCellValue(2, "DataValue", "T9SST")
             Dim shown As String = Nothing
             For Each pick In {"T9SE1", ""}
                 Session.Press(Session.Find(Of JS_FindBar)(screen, "JS_FindBar1"), "btnFind")   ' the tickets read again
