@@ -80,7 +80,7 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('SSCN', 'PortName1', 'PortName1', N'Tên cảng', 150, 4, 0, '', 6, 1, 0),
 ('SSCN', 'ExportDate', 'ExportDate', N'Ngày xuất', 90, 3, 0, '', 7, 1, 0),
 ('SSCN', 'IsClosed', 'IsClosed', N'Đã đóng', 60, 1, 5, '', 8, 1, 0),
-('IM79', 'IdentityID', 'IdentityID', N'Mã tem', 110, 4, 0, '', 1, 1, 0),
+('IM79', 'IdentityID', 'IdentityID', N'Mã định danh', 110, 4, 0, '', 1, 1, 0),
 ('IM79', 'TransID', 'TransID', N'Nghiệp vụ', 60, 4, 0, '', 2, 1, 0),
 ('IM79', 'WorkDate', 'WorkDate', N'Ngày SX', 90, 3, 0, '', 3, 1, 0),
 ('IM79', 'ShiftSub', 'ShiftSub', N'Ca', 50, 4, 0, '', 4, 1, 0),
