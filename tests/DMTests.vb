@@ -430,6 +430,23 @@ Public Class DMTests
         screen.Close()
     End Sub
 
+    ' A double-click on a DM12 row's object opens its ledger (DM13) on that row's object and account.
+    <Fact>
+    Public Sub DocumentLedgerOpensTheObjectsLedgerOnItsAccount()
+        Clear()
+        Document(40)
+        Dim screen = Session.Open("DM12")
+        Session.Find(Of AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date1 = Today.AddDays(-10)
+        Session.Find(Of AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date2 = Today
+        Session.Find(Of AP_ucPrintListed)(screen, "AP_AcctListed1").Text = "131T7"
+        Session.Press(screen, "btnGrid")
+        DoubleClick(Session.Find(Of GridView)(screen, "dgbGrid1"), 0, "DebtObjID")
+        Dim ledger = screen.MdiParent.MdiChildren.OfType(Of DM_rptARLedger).Single()
+        Assert.Equal("131T7 T7O", Session.Find(Of AP_ucPrintListed)(ledger, "AP_AcctListed1").Text & " " & Session.Find(Of Object)(ledger, "AP_ObjectListed1").Text)
+        ledger.Close()
+        screen.Close()
+    End Sub
+
     ' DMI's status button shows the run focused in its list in the status panel, whose Close closes the run: Edit then refuses it.
     <Fact>
     Public Sub InterestRunShowsInTheStatusPanel()

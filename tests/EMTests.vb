@@ -389,6 +389,7 @@ Public Class EMTests
         Assert.Equal(code.FixedID & "9042", Value("SELECT OrderID FROM EM_tblOrder WHERE MRowID = 'T9EN'"))
     End Sub
 
+    ' A result saved as not finished (iResult 0) is listed when ER reopens, on the unfinished results.
     <Fact>
     Public Sub Result_SavedOnItsScreenForAnOrdersMachineReopens()
         Exec("DELETE FROM EM_tblResult WHERE MachineID = 'T9E3'")
@@ -402,7 +403,7 @@ Public Class EMTests
             Session.Enter(screen, "slkModelID", "T9EM3")
             Session.Enter(screen, "txtMachineID", "T9E3")
             Session.Enter(screen, "txtEOmRowID", "T9EO3")
-            Session.Enter(screen, "cmbiResult", "1")
+            Session.Enter(screen, "cmbiResult", "0")
             Session.Enter(screen, "txtMemo1", "Kết quả thử")
             Dim lines = ListOf(Of EM_clsResult)(screen).DetailData
             Dim line = lines.NewRow()
@@ -410,9 +411,21 @@ Public Class EMTests
             lines.Rows.Add(line)
             Session.Press(screen, "btnSave")
         End Using
-        Assert.Equal(1, CInt(Value("SELECT iResult FROM EM_tblResult WHERE MachineID = 'T9E3' AND EOMRowID = 'T9EO3'")))
+        Assert.Equal(0, CInt(Value("SELECT iResult FROM EM_tblResult WHERE MachineID = 'T9E3' AND EOMRowID = 'T9EO3'")))
         Dim again = ListOf(Of EM_clsResult)(Session.Open("ER"))
         Assert.Contains(again.ListData.Rows.Cast(Of DataRow), Function(r) CStr(r("MachineID")) = "T9E3")
+    End Sub
+
+    ' EEL's list (a tick column beside its layout) shows each machine's code and name.
+    <Fact>
+    Public Sub MachineList_ShowsTheMachinesCodesAndNames()
+        Exec("DELETE FROM EM_tblMachine WHERE MachineID LIKE 'T9L%'")
+        Exec("INSERT INTO EM_tblMachine (MachineID, MachineName1) VALUES ('T9LA', 'Máy dệt A'), ('T9LB', 'Máy dệt B')")
+        Dim grid = Session.Find(Of DevExpress.XtraGrid.Views.Grid.GridView)(Session.Open("EEL"), "dgvList")
+        Dim shown = Enumerable.Range(0, grid.RowCount).Select(Function(i) String.Join(" ", grid.VisibleColumns.Cast(Of DevExpress.XtraGrid.Columns.GridColumn) _
+            .Where(Function(c) {"MachineID", "MachineName1"}.Contains(c.FieldName)).Select(Function(c) grid.GetRowCellDisplayText(i, c)))).ToArray()
+        Assert.Contains("T9LA Máy dệt A", shown)
+        Assert.Contains("T9LB Máy dệt B", shown)
     End Sub
 
     ' The catalogs' prints list their rows; a job's (EWL) and a model's structure (EMLS, from the model's screen) print the one on screen.

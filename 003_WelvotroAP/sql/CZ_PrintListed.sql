@@ -32,6 +32,8 @@ BEGIN
     IF EXISTS (SELECT 1 FROM information_schema.COLUMNS c WHERE c.TABLE_SCHEMA = DATABASE() AND c.TABLE_NAME = t AND c.COLUMN_NAME = 'UMID') THEN SET u = ', UMID'; END IF;
     -- An employee's row key comes along: the daily reports and work sheets put it on each worker picked.
     IF EXISTS (SELECT 1 FROM information_schema.COLUMNS c WHERE c.TABLE_SCHEMA = DATABASE() AND c.TABLE_NAME = t AND c.COLUMN_NAME = 'EmpRowID') THEN SET u = CONCAT(u, ', EmpRowID'); END IF;
+    -- A work template's kind comes along: EO puts it on the order it fills (txtWorkID_ButtonClick).
+    IF FilterID = 'EWL' THEN SET u = CONCAT(u, ', iWork'); END IF;
     -- The model and machine pickers filter on the row as M and on its category's flags as C (IsCap, IsMaint).
     IF FilterID IN ('EML', 'EEL') THEN SET j = ' M LEFT JOIN (SELECT c.MacCateID AS CateID, c.IsCap, c.IsMaint FROM EM_tblCategory c) C ON C.CateID = M.MacCateID'; END IF;
     IF t IS NULL THEN

@@ -154,7 +154,7 @@ BEGIN
     IF iReport = 1 THEN
         CREATE TEMPORARY TABLE DM_tmpOut AS
         SELECT l.DebtID, l.RefID, l.RefDate, l.DebtObjID, IFNULL(o.ObjectName1, '') AS ObjectName1, l.DueDate, l.InvRemark, x.MRowID,
-               x.DocumentDate, x.DocumentID, x.TransID, x.Memo1, x.AccountID, x.Debit, x.Credit, x.OrglID, x.OrglDeb, x.OrglCrd, x.Remark1
+               x.DocumentDate, x.DocumentID, x.TransID, x.Memo1, x.AccountID, x.AccountID AS DebtAcctID, x.Debit, x.Credit, x.OrglID, x.OrglDeb, x.OrglCrd, x.Remark1
           FROM DM_tmpLine x JOIN DM_tblDebtList l ON l.DebtID = x.DebtID
           LEFT JOIN CL_tblObjectList o ON o.ObjectID = l.DebtObjID
          WHERE x.DocumentDate >= Date1 AND (IFNULL(RefID, '') IN ('', '%') OR l.RefID = RefID)

@@ -179,7 +179,7 @@ CREATE PROCEDURE EM_spOrder_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), 
 BEGIN
     SET @EM_sql = CONCAT('SELECT O.* FROM (SELECT o.MRowID, o.OrderID, o.OrderDate, o.OrderID AS DocumentID, o.OrderDate AS DocumentDate, o.Memo1, o.Memo2, o.DepartID, o.BranchID, o.ModelID, ',
                          'o.WorkID, IFNULL(w.WorkName1, '''') AS WorkName1, IFNULL(w.iWork, 0) AS iWork, o.StaffID, o.iApp, o.iClosed, ',
-                         '(SELECT COUNT(*) FROM EM_tblResult r WHERE r.EOMRowID = o.MRowID) AS ProgrEO, o.TransID, o.CreatorID, o.CreatedDate ',
+                         '(SELECT COUNT(*) FROM EM_tblResult r WHERE r.EOMRowID = o.MRowID) AS ProgrEO, 0 AS iColor, o.TransID, o.CreatorID, o.CreatedDate ',
                          'FROM EM_tblOrder o LEFT JOIN EM_tblWork w ON w.WorkID = o.WorkID) O ',
                          IFNULL(`Where`, ''), ' ORDER BY O.OrderDate, O.OrderID');
     PREPARE EM_stmt FROM @EM_sql;

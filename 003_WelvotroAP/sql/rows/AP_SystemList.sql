@@ -11,3 +11,7 @@ INSERT INTO AP_tblSystemList (FilterID, CodeID, CodeName1, CodeName2, iRow) VALU
 ('iAuto', '0', N'Ký tự', 'Text', 0), ('iAuto', '1', N'Loại dữ liệu', 'Data set', 1), ('iAuto', '2', N'Đơn vị', 'Branch', 2),
 ('iAuto', '3', N'Nghiệp vụ', 'Transaction', 3), ('iAuto', '4', N'Ngày', 'Date', 4), ('iAuto', '5', N'Đối tượng', 'Object', 5),
 ('iAuto', '6', N'Tài khoản ngân hàng', 'Bank account', 6), ('iAuto', '7', N'Danh mục', 'List', 7), ('iAuto', '9', N'Mã riêng', 'Custom', 9);
+-- MethodFA (ADS, OT_ucSetup): how an asset's first month of use is depreciated; MZ_tblSetup keeps the code (04 by default).
+INSERT INTO AP_tblSystemList (FilterID, CodeID, CodeName1, CodeName2, iRow) VALUES
+('MethodFA', '01', N'Tính đủ tháng', 'Whole month', 1), ('MethodFA', '02', N'Tính từ tháng sau', 'From the next month', 2),
+('MethodFA', '03', N'Tính nửa tháng', 'Half a month', 3), ('MethodFA', '04', N'Tính theo số ngày sử dụng', 'By the days in use', 4);

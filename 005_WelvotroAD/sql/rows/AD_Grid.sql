@@ -105,3 +105,6 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('ADUL', 'LineID1', 'LineID1', N'Line 1', 70, 4, 6, 2, 1),
 ('ADUL', 'LineID2', 'LineID2', N'Line 2', 70, 4, 6, 3, 1),
 ('ADUL', 'LineID3', 'LineID3', N'Line 3', 70, 4, 6, 4, 1);
+-- ADLG's row menu (AP_frmAuditLog.dgvList_MenuClick): the change history of a deleted or modified voucher (YY_rptViewLogs).
+INSERT INTO AP_tblGridMenu (GridID, MenuID, LangID, MenuText, iRow, IsGroup) VALUES
+('ADLG', 'ADLG', 'VN', N'Lịch sử thay đổi chi tiết', 1, 0), ('ADLG', 'ADLG', 'EG', 'Detailed change history', 1, 0);

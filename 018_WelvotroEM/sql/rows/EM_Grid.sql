@@ -216,3 +216,34 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('EM49', 'ResultDate', 'ResultDate', N'Ngày thực hiện', 90, 3, 3, '', 12, 0, 0, 1),
 ('EM49', 'iResult', 'iResult', N'Đánh giá', 60, 1, 2, 'N0', 13, 0, 0, 1),
 ('EM49', 'Memo1', 'Memo1', N'Diễn giải', 200, 4, 0, '', 14, 0, 0, 1);
+-- The lists of machines (EEL), maintenance plans (EM) and orders (EO), which add a tick column: the columns of EM_spMachine_Find,
+-- EM_spMaster_Find and EM_spOrder_Find that name each row.
+INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly, IsCount, IsFilterRow, IsGroupPanel, IsShowFooter) VALUES
+('EEL', N'Danh mục máy', 1, 1, 1, 0, 1), ('EM', N'Kế hoạch bảo trì', 1, 1, 1, 0, 1), ('EO', N'Lệnh bảo trì', 1, 1, 1, 0, 1);
+INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex, IsSum, IsAllowEdit, IsVisible) VALUES
+('EEL', 'MachineID', 'MachineID', N'Mã máy', 100, 4, 0, '', 0, 0, 0, 1),
+('EEL', 'MachineName1', 'MachineName1', N'Tên máy', 200, 4, 0, '', 1, 0, 0, 1),
+('EEL', 'ModelID', 'ModelID', N'Mã model', 90, 4, 0, '', 2, 0, 0, 1),
+('EEL', 'ModelName1', 'ModelName1', N'Tên model', 180, 4, 0, '', 3, 0, 0, 1),
+('EEL', 'ProdLineID', 'ProdLineID', N'Nhóm máy', 80, 4, 0, '', 4, 0, 0, 1),
+('EEL', 'DepartID', 'DepartID', N'Bộ phận', 80, 4, 0, '', 5, 0, 0, 1),
+('EEL', 'BranchID', 'BranchID', N'Đơn vị', 60, 4, 0, '', 6, 0, 0, 1),
+('EEL', 'SeriNo', 'SeriNo', N'Số Seri', 100, 4, 0, '', 7, 0, 0, 1),
+('EM', 'MRowID', 'MRowID', 'MRowID', 80, 4, 0, '', 0, 0, 0, 0),
+('EM', 'MasterID', 'MasterID', N'Số chứng từ', 100, 4, 0, '', 1, 0, 0, 1),
+('EM', 'PeriodID', 'PeriodID', N'Kỳ lập kế hoạch', 80, 4, 0, '', 2, 0, 0, 1),
+('EM', 'DepartID', 'DepartID', N'Bộ phận', 80, 4, 0, '', 3, 0, 0, 1),
+('EM', 'Memo1', 'Memo1', N'Diễn giải', 250, 4, 0, '', 4, 0, 0, 1),
+('EM', 'BranchID', 'BranchID', N'Đơn vị', 60, 4, 0, '', 5, 0, 0, 1),
+('EM', 'CreatorID', 'CreatorID', N'Người tạo', 80, 4, 0, '', 6, 0, 0, 1),
+('EO', 'MRowID', 'MRowID', 'MRowID', 80, 4, 0, '', 0, 0, 0, 0),
+('EO', 'OrderID', 'OrderID', N'Số chứng từ', 100, 4, 0, '', 1, 0, 0, 1),
+('EO', 'OrderDate', 'OrderDate', N'Ngày lập', 80, 3, 0, '', 2, 0, 0, 1),
+('EO', 'Memo1', 'Memo1', N'Diễn giải', 200, 4, 0, '', 3, 0, 0, 1),
+('EO', 'DepartID', 'DepartID', N'Đối tượng', 80, 4, 0, '', 4, 0, 0, 1),
+('EO', 'ModelID', 'ModelID', N'Kiểu/mẫu máy', 90, 4, 0, '', 5, 0, 0, 1),
+('EO', 'WorkID', 'WorkID', N'Hạng mục', 80, 4, 0, '', 6, 0, 0, 1),
+('EO', 'WorkName1', 'WorkName1', N'Tên hạng mục', 200, 4, 0, '', 7, 0, 0, 1),
+('EO', 'StaffID', 'StaffID', N'Người thực hiện', 80, 4, 0, '', 8, 0, 0, 1),
+('EO', 'BranchID', 'BranchID', N'Đơn vị', 60, 4, 0, '', 9, 0, 0, 1),
+('EO', 'CreatorID', 'CreatorID', N'Người tạo', 80, 4, 0, '', 10, 0, 0, 1);
