@@ -1,4 +1,4 @@
-Imports DevExpress.XtraGrid.Views.Grid
+﻿Imports DevExpress.XtraGrid.Views.Grid
 Imports Welvotro.CL
 
 <Collection("Program")>
@@ -665,21 +665,22 @@ Public Class CatalogTests
         End Try
     End Sub
 
-    ' CLI's unit-1 dialog: cement kept in kg, a bag 50 kg (1 kg = 0.02 bag), moved to tonnes (1 kg = 0.001 t): a tonne is 20 bags
-    ' and 1000 kg, so a bag still weighs 50 kg.
+    ' CLI's unit-1 dialog: cement kept in kg, a bag 50 kg (1 kg = 0.02 bag), moved to grams (1 kg = 1000 g): a gram is 0.00002 bag and 0.001 kg,
+    ' so the 50 kg bag still weighs 50,000 g, on the screen and on reopen.
     <Fact>
     Public Sub ItemList_UnitOneChangeKeepsTheSizeOfTheOtherUnits()
-        Exec("INSERT IGNORE INTO CL_tblItemUM (UMID, UMName1) VALUES ('T9KG', 'Kg'), ('T9TAN', 'Tấn'), ('T9BAO', 'Bao')")
+        Exec("INSERT IGNORE INTO CL_tblItemUM (UMID, UMName1) VALUES ('T9KG', 'Kg'), ('T9G', 'Gam'), ('T9BAO', 'Bao')")
         Exec("REPLACE INTO CL_tblItemList (ItemID, ItemName1, UMID, UMID1, UMID2, UMID3, Factor, Factor1, Factor3) VALUES ('T9XM', 'Xi măng', 'T9KG', 'T9KG', 'T9BAO', 'T9KG', 1, 0.02, 1)")
         Dim screen = OpenOn("CLI", "ItemID", "T9XM")
         Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabList").SelectedTabPage = Session.Find(Of DevExpress.XtraTab.XtraTabPage)(screen, "pageItem")
         OnDialog(Of CL_frmItemListUM)(Sub(f)
-                                          Session.Enter(f, "cmbUMID", "T9TAN")
-                                          Session.Enter(f, "nudFactor", 0.001D)
+                                          Session.Enter(f, "cmbUMID", "T9G")
+                                          Session.Enter(f, "nudFactor", 1000D)
                                           Session.Press(Session.Find(Of Control)(f, "JS_ActionBar1"), "btnSave")
                                       End Sub,
                                       Sub() OnDialog(Of Welvotro.AP.AP_frmConfirmAlert)(Sub(c) c.DialogResult = DialogResult.OK, Sub() Session.Press(screen, "btnUM1")))
-        Assert.Equal({"T9TAN 20.00 1000.00 1000.00"}, Lines("SELECT CONCAT(UMID1, ' ', ROUND(Factor1, 2), ' ', ROUND(Factor, 2), ' ', ROUND(Factor3, 2)) FROM CL_tblItemList WHERE ItemID = 'T9XM'"))
+        Assert.Equal({"T9G 50000 1000 1000"}, Lines("SELECT CONCAT(UMID1, ' ', ROUND(1 / Factor1), ' ', ROUND(1 / Factor), ' ', ROUND(1 / Factor3)) FROM CL_tblItemList WHERE ItemID = 'T9XM'"))
+        Assert.Contains("1 T9BAO = " & 50000D.ToString("N2") & " T9G", Session.Find(Of Control)(OpenOn("CLI", "ItemID", "T9XM"), "txtFactor2").Text)
     End Sub
 
     <Fact>

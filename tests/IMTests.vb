@@ -1242,6 +1242,45 @@ Public Class IMTests
         Assert.Equal({"6212T9 2", "6272T9 3"}, Enumerable.Range(0, grid.RowCount).Select(Function(i) grid.GetRowCellValue(i, "OffAcctID") & " " & CInt(grid.GetRowCellValue(i, "QtyUM1"))))
     End Sub
 
+    ' IM42 with one of two production orders typed in its order box shows the requisition's line of that order alone.
+    <Fact>
+    Public Sub RequisitionTrial_WithAnOrderTyped_ShowsThatOrdersLine()
+        Clear()
+        Exec("REPLACE INTO MM_tblOrder (MRowID, OrderID, OrderDate, TransID) VALUES ('T9MM1', 'T9MOA-01', CURDATE(), 'MO'), ('T9MM2', 'T9MOA-02', CURDATE(), 'MO')")
+        Dim rs As New IM_clsRequire With {.Trans = New JS_clsTrans With {.TransID = "IS"}, .iSave = 2, .SessionID = JS_Funs.JS_NewID}
+        rs.ListLoad(" WHERE (1=0)")
+        rs.ListAdd()
+        rs.ItemLoad(True)
+        For Each x In {New With {.MO = "T9MM1", .Qty = 2D}, New With {.MO = "T9MM2", .Qty = 3D}}
+            Dim line = rs.ItemNew()
+            line("ItemID") = Item : line("StoreID") = S1 : line("QtyUM1") = x.Qty : line("MOMRowID") = x.MO
+        Next
+        Assert.True(rs.ItemSave() AndAlso rs.ListSave())
+        Dim screen = Session.Open("IM42")
+        Session.Find(Of AP.AP_ucPrintListed)(screen, "AP_ItemListed1").Text = Item
+        Session.Find(Of AP.AP_ucPrintListed)(screen, "AP_MOListed1").Text = "T9MOA-01"
+        Session.Press(screen, "btnGrid")
+        Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
+        Assert.Equal({2}, Enumerable.Range(0, grid.RowCount).Select(Function(i) CInt(grid.GetRowCellValue(i, "RQtyUM1"))))
+    End Sub
+
+    ' A double-click on an IM86 row opens the issue it comes from on that issue.
+    <Fact>
+    Public Sub UsageOfMaterials_DoubleClickOnARow_OpensItsIssue()
+        Clear()
+        Stock("II", S1, 10D, 1000D, Today)
+        Dim issue = Stock("IE", S1, 4D, 400D, Today).ListPosition()
+        Exec("UPDATE IM_tblEntryItem SET ProjID = 'T9MPJ' WHERE MRowID = '" & CStr(issue("MRowID")) & "'")
+        Dim screen = Session.Open("IM86")
+        Session.Find(Of AP.AP_ucPrintListed)(screen, "AP_ItemListed1").Text = Item
+        Session.Press(screen, "btnGrid")
+        Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
+        GetType(GridView).GetMethod("OnRowCellClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).
+            Invoke(grid, {0, grid.Columns("QtyUM1"), MouseButtons.Left, 2, Point.Empty})
+        Dim opened = Session.Find(Of GridView)(screen.MdiParent.MdiChildren.OfType(Of IM_frmInside).Single(), "dgvList")
+        Assert.Equal({CStr(issue("DocumentID"))}, Enumerable.Range(0, opened.RowCount).Select(Function(i) CStr(opened.GetRowCellValue(i, "DocumentID"))))
+    End Sub
+
     ' IMZ2 without its per-account box costs the item at one average across its two stock accounts, and its clean-up then finds no
     ' value left on the item's stock of 0 (each account alone holds what the other lacks).
     <Fact>

@@ -34,15 +34,27 @@ BEGIN
      ORDER BY d.ItemID, d.ColorID, d.SizeID, d.StoreID;
 END //
 
--- The document's items with their stock now and what the open orders will bring in or take out (IsPO purchase, IsSO sales,
--- IsMF/IsMM production): no part keeps order lines in the database yet, so those columns are 0 and QtyVirt is the stock.
+-- The document's items with their stock now and what the open orders will bring in or take out: QtyPO what the open purchase orders'
+-- lines have still to receive (PI), QtySO what the open sales orders' lines have still to deliver (SI less ST), in the line's store
+-- (every store when the line names none). Production (QtyMF, QtyMM) is not counted, and QtyVirt is the stock plus QtyPO less QtySO.
 CREATE PROCEDURE IM_spViewVirtual_Load(IN SessionID VARCHAR(20), IN TransID VARCHAR(10), IN IsPO BOOLEAN, IN IsSO BOOLEAN, IN IsMF BOOLEAN, IN IsMM BOOLEAN)
 BEGIN
     CALL IM_spViewInstant_Doc(SessionID);
     SELECT v.*, v.QtyBal + v.QtyPO - v.QtySO + v.QtyMF - v.QtyMM AS QtyVirt
       FROM (SELECT d.ItemID, IFNULL(c.ItemName1, '') AS ItemName1, d.ColorID, d.SizeID, d.StoreID, IFNULL(c.UMID1, '') AS UMID1,
-                   IM_fnQtyBal(d.ItemID, d.ColorID, d.SizeID, d.StoreID, '', 1) AS QtyBal, CAST(0 AS DECIMAL(18,4)) AS QtyPO,
-                   CAST(0 AS DECIMAL(18,4)) AS QtySO, CAST(0 AS DECIMAL(18,4)) AS QtyMF, CAST(0 AS DECIMAL(18,4)) AS QtyMM
+                   IM_fnQtyBal(d.ItemID, d.ColorID, d.SizeID, d.StoreID, '', 1) AS QtyBal,
+                   CAST(IFNULL((SELECT SUM(GREATEST(0, p.QtyUM1 - IFNULL((SELECT SUM(r.QtyUM1) FROM PM_tblReceiveItem r JOIN GA_tblEntry e ON e.MRowID = r.MRowID
+                                                                           WHERE r.PODRowID = p.RowID AND e.TransID = 'PI'), 0)))
+                                  FROM PM_tblOrderItem p JOIN PM_tblOrder o ON o.MRowID = p.MRowID
+                                 WHERE o.iClosed = 0 AND p.ItemID = d.ItemID AND p.ColorID = d.ColorID AND p.SizeID = d.SizeID
+                                   AND (d.StoreID = '' OR p.StoreID = d.StoreID)), 0) AS DECIMAL(18,4)) AS QtyPO,
+                   CAST(IFNULL((SELECT SUM(GREATEST(0, s.QtyUM1 - IFNULL((SELECT SUM(IF(e.TransID = 'ST', -1, 1) * i.QtyUM1) FROM SM_tblDeliverySub b
+                                                                             JOIN SM_tblDeliveryItem i ON i.RowID = b.RowID JOIN GA_tblEntry e ON e.MRowID = i.MRowID
+                                                                           WHERE b.SODRowID = s.RowID), 0)))
+                                  FROM SM_tblOrderItem s JOIN SM_tblOrder o ON o.MRowID = s.MRowID
+                                 WHERE o.iClosed = 0 AND s.ItemID = d.ItemID AND s.ColorID = d.ColorID AND s.SizeID = d.SizeID
+                                   AND (d.StoreID = '' OR s.StoreID = d.StoreID)), 0) AS DECIMAL(18,4)) AS QtySO,
+                   CAST(0 AS DECIMAL(18,4)) AS QtyMF, CAST(0 AS DECIMAL(18,4)) AS QtyMM
               FROM IM_ttDoc d LEFT JOIN CL_tblItemList c ON c.ItemID = d.ItemID) v
      ORDER BY v.ItemID, v.ColorID, v.SizeID, v.StoreID;
 END //

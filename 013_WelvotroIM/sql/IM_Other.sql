@@ -300,8 +300,8 @@ BEGIN
         'IFNULL(l.LotNo, '''') AS LotNo, IF(q.QtyUM1 = 0, 0, q.CostAmt / q.QtyUM1) AS CostUM1, IF(q.QtyUM2 = 0, 0, q.CostAmt / q.QtyUM2) AS CostUM2, ',
         'IFNULL(c.ItemName1, '''') AS ItemName1, IFNULL(c.UMID1, '''') AS UMID1, IFNULL(c.UMID2, '''') AS UMID2, IFNULL(c.UMID3, '''') AS UMID3, ',
         'IFNULL(c.Factor1, 1) AS Factor1, IFNULL(c.Factor3, 1) AS Factor3, IFNULL(c.iDecUM1, 2) AS iDecUM1, IFNULL(c.iDecUM2, 2) AS iDecUM2, ',
-        'IFNULL(c.iDecUM3, 2) AS iDecUM3, IFNULL(c.IsLotSeri, 0) AS IsLotSeri, 0 AS iLocked, '''' AS CellHint, '''' AS RSID ', ' FROM (SELECT q.* ', `From`, ') q',
-        ' LEFT JOIN CL_tblItemList c ON c.ItemID = q.ItemID LEFT JOIN CL_tblItemLot l ON l.LotID = q.LotID ORDER BY q.IsImp, q.iRow');
+        'IFNULL(c.iDecUM3, 2) AS iDecUM3, IFNULL(c.IsLotSeri, 0) AS IsLotSeri, 0 AS iLocked, '''' AS CellHint, '''' AS RSID, IFNULL(so.OrderID, '''') AS SOID ', ' FROM (SELECT q.* ', `From`, ') q',
+        ' LEFT JOIN CL_tblItemList c ON c.ItemID = q.ItemID LEFT JOIN CL_tblItemLot l ON l.LotID = q.LotID LEFT JOIN SM_tblOrder so ON so.MRowID = q.SOMRowID ORDER BY q.IsImp, q.iRow');
     PREPARE IM_stmt FROM @IM_sql;
     EXECUTE IM_stmt USING @IM_arg;
     DEALLOCATE PREPARE IM_stmt;
@@ -461,8 +461,8 @@ BEGIN
         'IFNULL(c.Factor1, 1) AS Factor1, IFNULL(c.Factor3, 1) AS Factor3, IFNULL(c.iDecUM1, 2) AS iDecUM1, IFNULL(c.iDecUM2, 2) AS iDecUM2, ',
         'IFNULL(c.iDecUM3, 2) AS iDecUM3, IFNULL(c.IsLotSeri, 0) AS IsLotSeri, IFNULL(c.IsColor, 0) AS IsColor, IFNULL(c.IsSize, 0) AS IsSize, ',
         'IFNULL(c.IsAbc, 0) AS IsAbc, IM_fnQtyBal(q.ItemID, q.ColorID, q.SizeID, q.StoreID, '''', 1) AS QtyBal1, ',
-        'q.QtyUM1 - IM_fnQtyBal(q.ItemID, q.ColorID, q.SizeID, q.StoreID, '''', 1) AS QtyDif1, '''' AS CellHint ', ' FROM (SELECT q.* ', `From`, ') q',
-        ' LEFT JOIN CL_tblItemList c ON c.ItemID = q.ItemID LEFT JOIN CL_tblItemLot l ON l.LotID = q.LotID ORDER BY q.iRow');
+        'q.QtyUM1 - IM_fnQtyBal(q.ItemID, q.ColorID, q.SizeID, q.StoreID, '''', 1) AS QtyDif1, '''' AS CellHint, IFNULL(so.OrderID, '''') AS SOID ', ' FROM (SELECT q.* ', `From`, ') q',
+        ' LEFT JOIN CL_tblItemList c ON c.ItemID = q.ItemID LEFT JOIN CL_tblItemLot l ON l.LotID = q.LotID LEFT JOIN SM_tblOrder so ON so.MRowID = q.SOMRowID ORDER BY q.iRow');
     PREPARE IM_stmt FROM @IM_sql;
     EXECUTE IM_stmt USING @IM_arg;
     DEALLOCATE PREPARE IM_stmt;
@@ -503,17 +503,17 @@ END //
 -- The items in store StoreID (every store when empty) on the books at Date2, as lines to count (quantity and value).
 CREATE PROCEDURE IM_spRecordItem_Bal(IN StoreID VARCHAR(50), IN Date2 DATE, IN iData TINYINT, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    SELECT LEFT(REPLACE(UUID(), '-', ''), 20) AS RowID, b.ItemID, b.ColorID, b.SizeID, b.AbcID, b.LotID, '' AS IdentityID, '' AS SOmRowID,
+    SELECT LEFT(REPLACE(UUID(), '-', ''), 20) AS RowID, b.ItemID, b.ColorID, b.SizeID, b.AbcID, b.LotID, '' AS IdentityID, '' AS SOmRowID, '' AS SOID,
            b.QtyUM1, b.QtyUM2, b.QtyUM3, b.CostAmt, b.StoreID, '' AS LocalID, b.IvmAcctID, '' AS Remark1, '' AS Remark2, FALSE AS IsFixed,
            FALSE AS IsScale, 0 AS iRow, IFNULL(c.ItemName1, '') AS ItemName1, IFNULL(c.UMID1, '') AS UMID1, IFNULL(c.UMID2, '') AS UMID2,
-           IFNULL(c.UMID3, '') AS UMID3, IFNULL(c.Factor1, 1) AS Factor1, IFNULL(c.Factor3, 1) AS Factor3, '' AS LotNo
+           IFNULL(c.UMID3, '') AS UMID3, IFNULL(c.Factor1, 1) AS Factor1, IFNULL(c.Factor3, 1) AS Factor3, IFNULL(t.LotNo, '') AS LotNo
       FROM (SELECT i.ItemID, i.ColorID, i.SizeID, i.AbcID, i.LotID, i.StoreID, i.IvmAcctID, SUM(IF(i.IsInput, 1, -1) * i.QtyUM1) AS QtyUM1,
                    SUM(IF(i.IsInput, 1, -1) * i.QtyUM2) AS QtyUM2, SUM(IF(i.IsInput, 1, -1) * i.QtyUM3) AS QtyUM3,
                    SUM(IF(i.IsInput, 1, -1) * i.CostAmt) AS CostAmt
               FROM IM_tblEntryItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID
              WHERE e.DocumentDate <= IFNULL(Date2, CURDATE()) AND (IFNULL(StoreID, '') = '' OR i.StoreID = StoreID)
              GROUP BY i.ItemID, i.ColorID, i.SizeID, i.AbcID, i.LotID, i.StoreID, i.IvmAcctID) b
-      LEFT JOIN CL_tblItemList c ON c.ItemID = b.ItemID
+      LEFT JOIN CL_tblItemList c ON c.ItemID = b.ItemID LEFT JOIN CL_tblItemLot t ON t.LotID = b.LotID
      WHERE b.QtyUM1 <> 0 OR b.CostAmt <> 0
      ORDER BY b.StoreID, b.ItemID;
 END //

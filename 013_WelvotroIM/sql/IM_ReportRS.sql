@@ -33,7 +33,8 @@ BEGIN
                AND IM_fnIn(SessionID, 'ADT', q.TransIV, TransIV) AND IM_fnIn(SessionID, 'CLO', e.ObjectID, ObjectID)
                AND IM_fnIn(SessionID, 'RS', e.DocumentID, RSID)
                AND IM_fnIn(SessionID, 'SO', IFNULL((SELECT s.OrderID FROM SM_tblOrder s WHERE s.MRowID = i.SOMRowID), ''), SOID)
-               AND IM_fnIn(SessionID, 'PO', i.POMRowID, POID) AND IM_fnIn(SessionID, 'PR', i.MOMRowID, MOID)
+               AND IM_fnIn(SessionID, 'PO', IFNULL((SELECT p.OrderID FROM PM_tblOrder p WHERE p.MRowID = i.POMRowID), ''), POID)
+               AND IM_fnIn(SessionID, 'PR', IFNULL((SELECT m.OrderID FROM MM_tblOrder m WHERE m.MRowID = i.MOMRowID), ''), MOID)
                AND IM_fnIn(SessionID, 'CLI', i.ItemID, ItemID) AND IM_fnIn(SessionID, 'CLIC', i.ColorID, ColorID)
                AND IM_fnIn(SessionID, 'CLIZ', i.SizeID, SizeID)) x;
     DELETE o FROM IM_ttOut o
@@ -80,7 +81,9 @@ BEGIN
               FROM IM_tblMoveItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID LEFT JOIN CL_tblObjectList o ON o.ObjectID = e.ObjectID
               LEFT JOIN CL_tblItemList c ON c.ItemID = i.ItemID
              WHERE e.TransID = 'IX' AND e.DocumentDate <= Date2 AND CZ_fnBranch(SessionID, 'ADB', e.BranchID)
-               AND IM_fnIn(SessionID, 'CLO', e.ObjectID, ObjectID) AND IM_fnIn(SessionID, 'RS', e.DocumentID, RSID)
+               AND IM_fnIn(SessionID, 'CLO', e.ObjectID, ObjectID)
+               AND IM_fnIn(SessionID, 'RS', IFNULL((SELECT q.DocumentID FROM IM_tblRequireItem r JOIN IM_tblRequire q ON q.MRowID = r.MRowID
+                                                    WHERE r.RowID = i.IRSRowID), ''), RSID)
                AND IM_fnIn(SessionID, 'CLI', i.ItemID, ItemID) AND IM_fnIn(SessionID, 'CLIC', i.ColorID, ColorID)
                AND IM_fnIn(SessionID, 'CLIZ', i.SizeID, SizeID)
              GROUP BY e.MRowID, e.DocumentID, e.DocumentDate, e.TransID, e.Memo1, e.ObjectID, o.ObjectName1, e.BranchID, e.iClosed, i.ItemID,
@@ -183,7 +186,7 @@ DELIMITER ;
 DELIMITER //
 
 -- What went out to each machine (IM85, by MachineID) or project (IM86, by OffAcctID and ProjID) from Date1 to Date2: the lines of the
--- issues for use, per item (IsQty: quantities only, the value left at 0). As MM43/MM44: the IE vouchers a user typed (SysID '') and
+-- issues for use, per item and voucher (TransID, DocumentID: a double-click opens it; IsQty: quantities only, the value left at 0). As MM43/MM44: the IE vouchers a user typed (SysID '') and
 -- MM's issues to orders (ME, OE) less their returns (MI, OI); not the system's adjustments and clearings (IMZA/IMZB, IMZE, IMZ, MOC).
 CREATE PROCEDURE IM_spRpt_Use(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN iData TINYINT,
     IN MachineID VARCHAR(250), IN OffAcctID VARCHAR(250), IN ProjID VARCHAR(250), IN ItemGrpID VARCHAR(250), IN ItemID VARCHAR(250),
@@ -191,7 +194,7 @@ CREATE PROCEDURE IM_spRpt_Use(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 
 BEGIN
     DROP TEMPORARY TABLE IF EXISTS IM_ttOut;
     CREATE TEMPORARY TABLE IM_ttOut AS
-    SELECT i.MachineID, i.OffAcctID, i.ProjID, i.ItemID, MAX(IFNULL(c.ItemName1, '')) AS ItemName1, MAX(IFNULL(c.ItemGrpID, '')) AS ItemGrpID,
+    SELECT i.MachineID, i.OffAcctID, i.ProjID, e.TransID, e.DocumentID, e.DocumentDate, i.ItemID, MAX(IFNULL(c.ItemName1, '')) AS ItemName1, MAX(IFNULL(c.ItemGrpID, '')) AS ItemGrpID,
            MAX(IFNULL(c.UMID1, '')) AS UMID1, SUM(IF(i.IsInput, -1, 1) * i.QtyUM1) AS QtyUM1, SUM(IF(i.IsInput, -1, 1) * i.QtyUM2) AS QtyUM2,
            SUM(IF(i.IsInput, -1, 1) * i.QtyUM3) AS QtyUM3, IF(IFNULL(IsQty, 0), 0, SUM(IF(i.IsInput, -1, 1) * i.CostAmt)) AS CostAmt
       FROM IM_tblEntryItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID LEFT JOIN CL_tblItemList c ON c.ItemID = i.ItemID
@@ -201,9 +204,9 @@ BEGIN
        AND IM_fnIn(SessionID, 'EEL', i.MachineID, MachineID) AND IM_fnIn(SessionID, 'CLA', i.OffAcctID, OffAcctID)
        AND IM_fnIn(SessionID, 'CLR', i.ProjID, ProjID) AND IM_fnIn(SessionID, 'CLIG', IFNULL(c.ItemGrpID, ''), ItemGrpID)
        AND IM_fnIn(SessionID, 'CLI', i.ItemID, ItemID)
-     GROUP BY i.MachineID, i.OffAcctID, i.ProjID, i.ItemID;
+     GROUP BY i.MachineID, i.OffAcctID, i.ProjID, e.MRowID, e.TransID, e.DocumentID, e.DocumentDate, i.ItemID;
     CALL IM_spRpt_Keep(OutputName, Name);
-    SELECT o.* FROM IM_ttOut o ORDER BY o.MachineID, o.OffAcctID, o.ProjID, o.ItemID;
+    SELECT o.* FROM IM_ttOut o ORDER BY o.MachineID, o.OffAcctID, o.ProjID, o.ItemID, o.DocumentDate, o.DocumentID;
     DROP TEMPORARY TABLE IF EXISTS IM_ttOut;
 END //
 

@@ -772,6 +772,19 @@ INSERT INTO AP_tblFindBar (FindID, DataFind, DataField, DataType, DataCaption1, 
 ('IS', 'DocumentDate', 'DocumentDate', 3, N'Ngày', 'Date', '=', 3),
 ('IS', 'ObjectID', 'ObjectID', 4, N'Đối tượng', 'Object', 'Like', 4),
 ('IS', 'iClosed', 'iClosed', 1, N'Đã đóng', 'Closed', '=', 5),
+('IR', 'PeriodID', 'PeriodID', 4, N'Kỳ', 'Period', 'Like', 1),
+('IR', 'DocumentID', 'DocumentID', 4, N'Số chứng từ', 'Number', 'Like', 2),
+('IR', 'DocumentDate', 'DocumentDate', 3, N'Ngày', 'Date', '=', 3),
+('IR', 'ObjectID', 'ObjectID', 4, N'Đối tượng', 'Object', 'Like', 4),
+('IR', 'iClosed', 'iClosed', 1, N'Đã đóng', 'Closed', '=', 5),
+('IE', 'PeriodID', 'PeriodID', 4, N'Kỳ', 'Period', 'Like', 1),
+('IE', 'DocumentID', 'DocumentID', 4, N'Số chứng từ', 'Number', 'Like', 2),
+('IE', 'DocumentDate', 'DocumentDate', 3, N'Ngày', 'Date', '=', 3),
+('IE', 'ObjectID', 'ObjectID', 4, N'Đối tượng', 'Object', 'Like', 4),
+('II', 'PeriodID', 'PeriodID', 4, N'Kỳ', 'Period', 'Like', 1),
+('II', 'DocumentID', 'DocumentID', 4, N'Số chứng từ', 'Number', 'Like', 2),
+('II', 'DocumentDate', 'DocumentDate', 3, N'Ngày', 'Date', '=', 3),
+('II', 'ObjectID', 'ObjectID', 4, N'Đối tượng', 'Object', 'Like', 4),
 ('IST', 'PeriodID', 'PeriodID', 4, N'Kỳ', 'Period', 'Like', 1),
 ('IST', 'DocumentID', 'DocumentID', 4, N'Số chứng từ', 'Number', 'Like', 2),
 ('IST', 'DocumentDate', 'DocumentDate', 3, N'Ngày', 'Date', '=', 3),
@@ -826,3 +839,8 @@ SELECT g.GridID, IF(g.GridID = 'GEO' AND c.ColName = 'ObjectID', 'DepartID', c.C
         UNION ALL SELECT 'MO2IR', 'PO2IR' UNION ALL SELECT 'OO2IS', 'PO2IR' UNION ALL SELECT 'OO2IR', 'PO2IR' UNION ALL SELECT 'EO2IS', 'PO2IR'
         UNION ALL SELECT 'EO2IR', 'PO2IR') g ON g.Source = c.GridID
  WHERE NOT (g.GridID = 'GEO' AND c.ColName = 'ObjectName1');
+-- The row menus of the requisition list (IS, shared by IS and IR: IM42 opens IM42 or IM43 on the row's requisition) and of the transfer
+-- list (IX: IM16 opens IM82 on the row's transfer).
+INSERT INTO AP_tblGridMenu (GridID, MenuID, LangID, MenuText, iRow, IsGroup) VALUES
+('IS', 'IM42', 'VN', N'Tình trạng Yêu cầu xuất/nhập kho', 1, 0), ('IS', 'IM42', 'EG', 'Requisition status', 1, 0),
+('IX', 'IM16', 'VN', N'Kiểm tra hàng luân chuyển', 1, 0), ('IX', 'IM16', 'EG', 'Transfer check', 1, 0);
