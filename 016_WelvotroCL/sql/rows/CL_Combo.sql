@@ -46,7 +46,4 @@ INSERT INTO AP_tblCombo (ComboID, ColField, ColCaption, ColWidth, ColIndex) VALU
 ('ValueID', 'ValueID', N'Mã', 80, 0), ('ValueID', 'ValueName1', N'Giá trị', 200, 1),
 ('VatID', 'VatID', N'Mã', 80, 0), ('VatID', 'VatName1', N'Thuế suất', 200, 1),
 ('VerID', 'VerID', N'Mã', 80, 0), ('VerID', 'VerName1', N'Phiên bản', 200, 1),
-('MachineID', 'MachineID', N'Mã', 80, 0), ('MachineID', 'MachineName1', N'Máy', 200, 1),
-('SpotID', 'SpotID', N'Mã', 80, 0), ('SpotID', 'SpotName1', N'Vị trí bảo trì', 200, 1),
-('MRowID', 'ReportName', N'Mẫu in', 280, 0),
 ('ZoneID', 'ZoneID', N'Mã', 80, 0), ('ZoneID', 'ZoneName1', N'Khu vực', 200, 1);
