@@ -197,7 +197,9 @@ END //
 -- The item's labels (ColorID and SizeID: labels carry none, so they pick nothing out).
 CREATE PROCEDURE SS_spIdentityBal_Find(IN ItemID VARCHAR(50), IN ColorID VARCHAR(50), IN SizeID VARCHAR(50), IN `Where` TEXT)
 BEGIN
-    SET @SS_sql = CONCAT('SELECT L.* FROM SS_vwIdentityList L WHERE L.ItemID = ? ',
+    -- With the label's sales order (SORowID) as the lines' serial buttons copy it: SOmRowID and its number SOID.
+    SET @SS_sql = CONCAT('SELECT * FROM (SELECT v.*, v.SORowID AS SOmRowID, IFNULL(o.OrderID, '''') AS SOID FROM SS_vwIdentityList v ',
+                         'LEFT JOIN SM_tblOrder o ON o.MRowID = v.SORowID) L WHERE L.ItemID = ? ',
                          IFNULL(REGEXP_REPLACE(`Where`, '^[[:space:]]*WHERE', ' AND '), ''), ' ORDER BY L.IdentityID');
     SET @SS_item = IFNULL(ItemID, '');
     PREPARE SS_stmt FROM @SS_sql;
