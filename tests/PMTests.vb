@@ -247,6 +247,24 @@ Public Class PMTests
         Assert.Equal({"-2"}, Rows("SELECT CAST(IM_fnQtyBal('" & Item & "', '', '', '" & Store & "', '', 1) AS SIGNED)"))
     End Sub
 
+    ' On a saved receipt, starting to edit its line's cost (ShowingEditor reads the line's links) raises no error, and the new cost saves.
+    <Fact>
+    Public Sub Receipt_EditingASavedLinesCostSavesIt()
+        Clear()
+        Dim receipt = SavedDoc("PI", 5D, 20000D)
+        Dim screen = Session.Open("PI")
+        Pick(screen, "MRowID", receipt)
+        Session.Press(screen, "btnEdit")
+        Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
+        lines.FocusedRowHandle = 0 : lines.FocusedColumn = lines.Columns("CostUM")
+        Assert.True(CBool(GetType(DevExpress.XtraGrid.Views.Base.ColumnView).GetMethod("RaiseShowingEditor", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lines, Nothing)))
+        lines.SetRowCellValue(0, "CostUM", 21000D)
+        Using Session.Answer(DialogResult.Cancel)
+            Session.Press(screen, "btnSave")
+        End Using
+        Assert.Equal({"21000"}, Rows("SELECT CAST(CostUM AS UNSIGNED) FROM PM_tblReceiveItem WHERE MRowID = '" & receipt & "'"))
+    End Sub
+
     ' A return that takes a receipt's line through its picker is refused past that line's 36 (though the stock holds 46), and saves 36.
     <Fact>
     Public Sub Return_IsRefusedPastItsReceiptsLine()

@@ -710,8 +710,8 @@ Public Class SMTests
         Session.Find(Of Welvotro.AP.AP_ucPrintListed)(screen, "AP_ObjListed1").Text = Customer
         Session.Press(screen, "btnGrid")
         Dim rows = Session.Find(Of GridView)(screen, "dgbGrid")
-        Assert.Equal({Staff & " 3 300"}, Enumerable.Range(0, rows.RowCount).Select(Function(i) rows.GetRowCellValue(i, "StaffID") & " " &
-            CDec(rows.GetRowCellValue(i, "QtyUM1")).ToString("0.##") & " " & CDec(rows.GetRowCellValue(i, "BaseAmt")).ToString("0.##")).ToArray())
+        Assert.Equal({"SI " & Staff & " 4 400", "ST " & Staff & " -1 -100"}, Enumerable.Range(0, rows.RowCount).Select(Function(i) rows.GetRowCellValue(i, "TransID") & " " &
+            rows.GetRowCellValue(i, "StaffID") & " " & CDec(rows.GetRowCellValue(i, "QtyUM1")).ToString("0.##") & " " & CDec(rows.GetRowCellValue(i, "BaseAmt")).ToString("0.##")).ToArray())
     End Sub
 
     ' An order T7SX-1 of 10 of the item, planned by MM's plan T7MP-1; its production orders T7MO-1 (stage T7G1: 10 of a part, all received,
@@ -797,7 +797,7 @@ Public Class SMTests
 
     ' A report's Print previews its template (ReportID the menu code) over the rows the report wrote: the note T7SI-1 of 4 of the item
     ' (SM11 and its screen's codes, SM14, SM41, SM42, SM59), a return T7ST-1 (SM15), the note's commission to the salesman (SM46), the order
-    ' T7SX-1 (SM61, SM64, SM67, SM69, SM72), closed (SM66), approved (SM68), a parent order (SM65), its master plan T7SM-1 (SM71, SM73),
+    ' T7SX-1 (SM61, SM64, SM66, SM67, SM69, SM72), approved (SM68), a parent order (SM65), its master plan T7SM-1 (SM71, SM73),
     ' the order T7SO-1 that a note delivers (SM63); the discount and commission policies T7D-9 and T7C-9 shown on their screens (SDM, SPC).
     ' SM11's screen and SM64 print with a filter set: the customer.
     <Theory>
@@ -850,7 +850,6 @@ Public Class SMTests
             Exec("DELETE FROM SM_tblMaster WHERE MRowID = 'T7SM'")
             Exec("INSERT INTO SM_tblMaster (MRowID, MasterID, MasterDate, BranchID) VALUES ('T7SM', 'T7SM-1', CURDATE(), '" & JS_BranchID & "')")
             Exec("INSERT INTO SM_tblMasterItem (RowID, MRowID, SOMRowID, SODRowID, QtyUM1) VALUES ('T7SMI', 'T7SM', 'T7SX', 'T7SXL', 10)")
-            If code = "SM66" Then Exec("UPDATE SM_tblOrder SET iClosed = 1 WHERE MRowID = 'T7SX'")
             If code = "SM65" Then Exec("UPDATE SM_tblOrder SET IsParent = 1 WHERE MRowID = 'T7SX'")
             If code = "SM68" Then Proc("AP_spApprovedLog_Save", "TransID", "SO", "MRowID", "T7SX", "BranchID", JS_BranchID, "iAppSave", 1, "TaskText", "T7 duyệt", "AssignTo", "", "CreatorID", JS_LoginID)
         End If
@@ -873,22 +872,62 @@ Public Class SMTests
     <InlineData("SM69", "colSOID", "OrderID", "T7SO-1")>
     <InlineData("SM72", "colSOID", "OrderID", "T7SO-1")>
     Public Sub Report_DoubleClickOpensTheDocument(code As String, column As String, field As String, expected As String)
-        OrderSixDelivered()
-        Exec("DELETE FROM SM_tblOrder WHERE MRowID = 'T7SO2'")
-        Exec("INSERT INTO SM_tblOrder (MRowID, OrderID, ObjectID, BranchID) VALUES ('T7SO2', 'T7SO-2', '" & Customer & "', '" & JS_BranchID & "')")
+        TwoOrders()
         Exec("INSERT INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, ObjectID, BranchID, TransID) VALUES ('T7SI2', 'T7SI-2', CURDATE(), '" & Customer & "', '" & JS_BranchID & "', 'SI')")
         Exec("INSERT INTO SM_tblDelivery (MRowID) VALUES ('T7SI2')")
-        Exec("UPDATE SM_tblOrder SET OrderDate = CURDATE() WHERE MRowID IN ('T7SO', 'T7SO2')")
-        Dim screen = Session.Open(code)
-        Dim period = screen.Controls.Find("AP_PeriodDate1", True).OfType(Of Welvotro.AP.AP_ucPeriodDate).SingleOrDefault()
-        If period IsNot Nothing Then period.Date1 = Today : period.Date2 = Today
-        Session.Find(Of Welvotro.AP.AP_ucPrintListed)(screen, "AP_SOListed1").Text = "T7SO-1"
-        Session.Press(screen, "btnGrid")
+        Dim screen = OrdersOfToday(code, "T7SO-1")
         Dim rows = Session.Find(Of GridView)(screen, "dgbGrid")
         GetType(GridView).GetMethod("OnRowCellClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(rows, {0, rows.Columns.Cast(Of DevExpress.XtraGrid.Columns.GridColumn).Single(Function(c) c.Name = column), MouseButtons.Left, 2, Point.Empty})
         Application.DoEvents()
         Dim opened = screen.MdiParent.MdiChildren.Single(Function(f) f IsNot screen AndAlso Not TypeOf f Is Welvotro.AD.AD_frmDashboard)
         Assert.Equal({expected}, Grid(opened, "dgvList", field))
+    End Sub
+
+    ' The orders T7SO-1 (10 of the item, 6 delivered) and T7SO-2 (5 of it), both dated today and open.
+    Private Shared Sub TwoOrders()
+        OrderSixDelivered()
+        Exec("DELETE FROM SM_tblOrderItem WHERE RowID = 'T7SO2L'")
+        Exec("DELETE FROM SM_tblOrder WHERE MRowID = 'T7SO2'")
+        Exec("INSERT INTO SM_tblOrder (MRowID, OrderID, ObjectID, BranchID) VALUES ('T7SO2', 'T7SO-2', '" & Customer & "', '" & JS_BranchID & "')")
+        Exec("INSERT INTO SM_tblOrderItem (RowID, MRowID, ItemID, UMID, QtyUM, UnitUM) VALUES ('T7SO2L', 'T7SO2', '" & Item & "', 'CAI', 5, 100)")
+        Exec("UPDATE SM_tblOrder SET OrderDate = CURDATE(), iClosed = 0 WHERE MRowID IN ('T7SO', 'T7SO2')")
+    End Sub
+
+    ' The report screen code over today, its order box given orders, shown as a grid.
+    Private Shared Function OrdersOfToday(code As String, orders As String) As Form
+        Dim screen = Session.Open(code)
+        Dim period = screen.Controls.Find("AP_PeriodDate1", True).OfType(Of Welvotro.AP.AP_ucPeriodDate).SingleOrDefault()
+        If period IsNot Nothing Then period.Date1 = Today : period.Date2 = Today
+        Session.Find(Of Welvotro.AP.AP_ucPrintListed)(screen, "AP_SOListed1").Text = orders
+        Session.Press(screen, "btnGrid")
+        Return screen
+    End Function
+
+    ' SM66 with its status option 3 ("Hiện tại chưa đóng") lists the open order T7SO-1 and not T7SO-2, once closed.
+    <Fact>
+    Public Sub Report66_Option3ListsTheOpenOrderNotTheClosedOne()
+        TwoOrders()
+        Exec("UPDATE SM_tblOrder SET iClosed = 1 WHERE MRowID = 'T7SO2'")
+        Dim screen = OrdersOfToday("SM66", "")
+        Assert.Equal(3, CInt(Session.Find(Of Welvotro.AP.AP_ucOption)(screen, "optSO").Value))
+        Dim listed = Grid(screen, "dgbDetail", "SOID")
+        Assert.Contains("T7SO-1", listed)
+        Assert.DoesNotContain("T7SO-2", listed)
+    End Sub
+
+    ' SM61's row menu closes the one order ticked, T7SO-1 ("Đóng đơn hàng"); T7SO-2 stays open.
+    <Fact>
+    Public Sub Report61_ClosesTheOneTickedOrderOfTwo()
+        TwoOrders()
+        Dim screen = OrdersOfToday("SM61", "")
+        Dim grid = Session.Find(Of Welvotro.Libs.JS_GridBand)(screen, "dgbGrid")
+        Dim row = Enumerable.Range(0, grid.RowCount).Single(Function(i) CStr(grid.GetRowCellValue(i, "SOID")) = "T7SO-1")
+        grid.CheckSelection.SelectRow(row, True)
+        Dim hit As New DevExpress.XtraGrid.Views.Grid.ViewInfo.GridHitInfo With {.RowHandle = row, .HitTest = DevExpress.XtraGrid.Views.Grid.ViewInfo.GridHitTest.RowCell}
+        Dim e As New PopupMenuShowingEventArgs(GridMenuType.Row, New DevExpress.XtraGrid.Menu.GridViewMenu(grid), hit, Point.Empty)
+        grid.MenuShowing(e)
+        e.Menu.Items.Cast(Of DevExpress.Utils.Menu.DXMenuItem).Single(Function(m) m.Visible).OnClick()
+        Assert.Equal({"T7SO-1 2", "T7SO-2 0"}, Rows("SELECT CONCAT(OrderID, ' ', iClosed) FROM SM_tblOrder WHERE MRowID IN ('T7SO', 'T7SO2') ORDER BY OrderID"))
     End Sub
 
     ' The note's Weigh button links a truck ticket weighed in and out to the saved note, with the weight the user enters there.

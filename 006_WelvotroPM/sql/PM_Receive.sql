@@ -219,7 +219,8 @@ BEGIN
            IFNULL(c.iDecUM2, 0) AS iDecUM2, IFNULL(c.iDecUM3, 0) AS iDecUM3, IFNULL(c.VatID1, '') AS VatID1,
            q.OrglAmtBefVat + q.OrglAmtVat AS OrglAmtAftVat, q.BaseAmtBefVat + q.BaseAmtVat AS BaseAmtAftVat,
            IFNULL(p.OrderID, '') AS POID, IFNULL(s.OrderID, '') AS SOID, IFNULL(a.AbcName1, '') AS AbcName1, IFNULL(l.LotNo, '') AS LotNo,
-           IFNULL(r.DocumentID, '') AS RSID, '' AS FrameID, 0 AS iLocked
+           IFNULL(r.DocumentID, '') AS RSID, '' AS FrameID, 0 AS iLocked, IFNULL(o.SODRowID, '') AS SODRowID,
+           IFNULL(o.PCMRowID, '') AS PCMRowID
       FROM (SELECT i.* FROM PM_tblReceiveItem i WHERE NOT IFNULL(IsTemp, 0) AND i.MRowID = MRowID
             UNION ALL
             SELECT t.RowID, t.MRowID, t.SOMRowID, t.MPMRowID, t.POMRowID, t.IRSRowID, t.PIMRowID, t.PODRowID, t.ItemID, t.ColorID, t.SizeID,
@@ -231,7 +232,7 @@ BEGIN
       LEFT JOIN CL_tblItemAbc a ON a.AbcID = q.AbcID
       LEFT JOIN CL_tblItemLot l ON l.LotID = q.LotID
       LEFT JOIN PM_tblOrder p ON p.MRowID = q.POMRowID
-      LEFT JOIN SM_tblOrder s ON s.MRowID = q.SOMRowID
+      LEFT JOIN SM_tblOrder s ON s.MRowID = q.SOMRowID LEFT JOIN PM_tblOrderItem o ON o.RowID = q.PODRowID
       LEFT JOIN GA_tblEntry r ON r.MRowID = (SELECT d.MRowID FROM IM_tblRequireItem d WHERE d.RowID = q.IRSRowID AND q.IRSRowID <> '')
      ORDER BY q.iRow;
 END //

@@ -6,19 +6,20 @@ DELIMITER //
 
 -- PM_tmpPO: the order lines that the filters take, with what receipts took of them (QtyRec, AmtRec) and the balance. iPO 1: not closed
 -- and dated up to Date2; 2: dated Date1..Date2; 3: not closed. SOID, MPID, PRID, POID: the sales order, production plan, request and
--- order numbers; RItemID the product the line is for (its sales order line's item, else its own); iObject 2 domestic vendors, 3 overseas.
+-- order numbers (OrderID the order's, that a row opens; ProgrPO the percent received); RItemID the product the line is for (its sales order line's item, else its own); iObject 2 domestic vendors, 3 overseas.
 CREATE PROCEDURE PM_spReport_POLines(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN SOID VARCHAR(250), IN MPID VARCHAR(250),
     IN PRID VARCHAR(250), IN POID VARCHAR(250), IN CreatorID VARCHAR(250), IN ObjectID VARCHAR(250), IN RItemID VARCHAR(250),
     IN ItemID VARCHAR(250), IN ColorID VARCHAR(250), IN SizeID VARCHAR(250), IN iPO TINYINT, IN iObject TINYINT, IN IsBranch BOOLEAN)
 BEGIN
     DROP TEMPORARY TABLE IF EXISTS PM_tmpPO;
     CREATE TEMPORARY TABLE PM_tmpPO AS
-    SELECT o.MRowID, o.OrderID AS POID, o.OrderDate, o.BranchID, o.ObjectID, IFNULL(b.ObjectName1, '') AS ObjectName1, o.Memo1, o.OrglID,
+    SELECT o.MRowID, o.OrderID AS POID, o.OrderID, o.OrderDate, o.BranchID, o.ObjectID, IFNULL(b.ObjectName1, '') AS ObjectName1, o.Memo1, o.OrglID,
            o.iClosed, o.CreatorID, o.CreatedDate, IFNULL(s.OrderID, '') AS SOID, IFNULL(q.RequestID, '') AS PRID,
            IFNULL(m.MasterID, '') AS MPID, d.RowID, d.DevDate, d.ItemID,
            IFNULL(c.ItemName1, '') AS ItemName1, IFNULL(c.ItemGrpID, '') AS ItemGrpID, d.ColorID, d.SizeID, d.UMID,
            IFNULL(u.UMName1, d.UMID) AS UMName, d.QtyUM, d.QtyUM1, d.CostUM, d.BaseAmtBefVat, d.BaseAmtVat, IFNULL(r.QtyRec, 0) AS QtyRec,
-           IFNULL(r.AmtRec, 0) AS AmtRec, d.QtyUM - IFNULL(r.QtyRec, 0) AS QtyBal, r.LastDate
+           IFNULL(r.AmtRec, 0) AS AmtRec, d.QtyUM - IFNULL(r.QtyRec, 0) AS QtyBal, r.LastDate,
+           IF(d.QtyUM = 0, 0, 100 * IFNULL(r.QtyRec, 0) / d.QtyUM) AS ProgrPO
       FROM PM_tblOrder o JOIN PM_tblOrderItem d ON d.MRowID = o.MRowID
       LEFT JOIN CL_tblObjectList b ON b.ObjectID = o.ObjectID LEFT JOIN CL_tblItemList c ON c.ItemID = d.ItemID
       LEFT JOIN CL_tblItemUM u ON u.UMID = d.UMID LEFT JOIN SM_tblOrder s ON s.MRowID = d.SOMRowID LEFT JOIN PM_tblRequest q ON q.MRowID = d.PRMRowID
@@ -100,7 +101,7 @@ BEGIN
     CALL PM_spReport_Output(OutputName, 'PM_tmpPRorder', IsReturn);
 END //
 
--- Bảng tính giá mua hàng: each item received in the period with its amounts and its cost a unit 1 and 2, before VAT.
+-- Bảng tính giá mua hàng: each item of each receipt (TransID, DocumentID: the one a row opens) in the period with its amounts and its cost a unit 1 and 2, before VAT.
 CREATE PROCEDURE PM_rptPriceCalc(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN ObjectID VARCHAR(250), IN ItemGrpID VARCHAR(250),
     IN ItemID VARCHAR(250), IN ColorID VARCHAR(250), IN SizeID VARCHAR(250), IN iData TINYINT, IN iObject TINYINT, IN IsBranch BOOLEAN,
     IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
@@ -108,18 +109,19 @@ BEGIN
     CALL PM_spReport_Lines(SessionID, 'PI', Date1, Date2, '', ObjectID, '', ItemGrpID, ItemID, ColorID, SizeID, iData, iObject, IsBranch, '');
     DROP TEMPORARY TABLE IF EXISTS PM_tmpOut;
     CREATE TEMPORARY TABLE PM_tmpOut AS
-    SELECT l.ItemID, l.ItemName1, l.ColorID, l.SizeID, l.UM1Name, l.UM2Name, SUM(l.QtyUM1) AS QtyUM1, SUM(l.QtyUM2) AS QtyUM2,
+    SELECT l.TransID, l.DocumentID, l.ItemID, l.ItemName1, l.ColorID, l.SizeID, l.UM1Name, l.UM2Name, SUM(l.QtyUM1) AS QtyUM1, SUM(l.QtyUM2) AS QtyUM2,
            SUM(l.BaseAmt) AS BaseAmt, SUM(l.BaseAmtDis) AS BaseAmtDis, SUM(l.BaseAmtTax) AS BaseAmtTax, SUM(l.BaseAmtEcs) AS BaseAmtEcs,
            SUM(l.BaseAmtTax + l.BaseAmtEcs) AS BaseAmtPA, SUM(l.BaseAmtBefVat) AS BaseAmtBefVat,
            IF(SUM(l.QtyUM1) = 0, 0, SUM(l.BaseAmtBefVat + l.BaseAmtTax + l.BaseAmtEcs) / SUM(l.QtyUM1)) AS BaseCost1BefVat,
            IF(SUM(l.QtyUM2) = 0, 0, SUM(l.BaseAmtBefVat + l.BaseAmtTax + l.BaseAmtEcs) / SUM(l.QtyUM2)) AS BaseCost2BefVat
       FROM PM_tmpLine l
-     GROUP BY l.ItemID, l.ItemName1, l.ColorID, l.SizeID, l.UM1Name, l.UM2Name
-     ORDER BY l.ItemID, l.ColorID, l.SizeID;
+     GROUP BY l.TransID, l.DocumentID, l.ItemID, l.ItemName1, l.ColorID, l.SizeID, l.UM1Name, l.UM2Name
+     ORDER BY l.ItemID, l.ColorID, l.SizeID, l.DocumentID;
     CALL PM_spReport_Output(OutputName, 'PM_tmpPriceCalc', IsReturn);
 END //
 
--- Phân tích mua hàng: the period's receipts less returns by vendor (the debt partner when IsDebtObj) and item.
+-- Phân tích mua hàng: the period's receipts less returns by vendor (the debt partner when IsDebtObj) and item, a row a document (TransID,
+-- DocumentID: the one a row opens).
 CREATE PROCEDURE PM_rptAnalysis(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN ObjectID VARCHAR(250), IN StoreID VARCHAR(250),
     IN ItemGrpID VARCHAR(250), IN ItemID VARCHAR(250), IN ColorID VARCHAR(250), IN SizeID VARCHAR(250), IN iData TINYINT, IN iObject TINYINT,
     IN IsDebtObj BOOLEAN, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
@@ -128,12 +130,12 @@ BEGIN
                            IsBranch, '');
     DROP TEMPORARY TABLE IF EXISTS PM_tmpOut;
     CREATE TEMPORARY TABLE PM_tmpOut AS
-    SELECT IF(IFNULL(IsDebtObj, 0), r.DebtObjID, l.ObjectID) AS ObjectID, l.ItemID, l.ItemName1, l.ItemGrpID, l.UMID1, l.UM1Name,
+    SELECT l.TransID, l.DocumentID, IF(IFNULL(IsDebtObj, 0), r.DebtObjID, l.ObjectID) AS ObjectID, l.ItemID, l.ItemName1, l.ItemGrpID, l.UMID1, l.UM1Name,
            SUM(IF(l.TransID = 'PT', -1, 1) * l.QtyUM1) AS QtyUM1, SUM(IF(l.TransID = 'PT', -1, 1) * l.BaseAmtBefVat) AS BaseAmtBefVat,
            SUM(IF(l.TransID = 'PT', -1, 1) * l.BaseAmtVat) AS BaseAmtVat, SUM(IF(l.TransID = 'PT', -1, 1) * l.BaseAmtAftVat) AS BaseAmtAftVat
       FROM PM_tmpLine l JOIN PM_tblReceive r ON r.MRowID = l.MRowID
-     GROUP BY IF(IFNULL(IsDebtObj, 0), r.DebtObjID, l.ObjectID), l.ItemID, l.ItemName1, l.ItemGrpID, l.UMID1, l.UM1Name
-     ORDER BY 1, l.ItemID;
+     GROUP BY l.TransID, l.DocumentID, IF(IFNULL(IsDebtObj, 0), r.DebtObjID, l.ObjectID), l.ItemID, l.ItemName1, l.ItemGrpID, l.UMID1, l.UM1Name
+     ORDER BY 3, l.ItemID, l.DocumentID;
     CALL PM_spReport_Output(OutputName, 'PM_tmpAnalysis', IsReturn);
 END //
 

@@ -5,7 +5,7 @@
 
 DELIMITER //
 
--- Tình trạng yêu cầu mua hàng: iPR 1 not closed up to Date2, 2 dated Date1..Date2, 3 not closed.
+-- Tình trạng yêu cầu mua hàng: iPR 1 not closed up to Date2, 2 dated Date1..Date2, 3 not closed; QtyUM1RI what is left to order.
 CREATE PROCEDURE PM_rptPRtrack(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN SOID VARCHAR(250), IN MPID VARCHAR(250),
     IN PRID VARCHAR(250), IN CreatorID VARCHAR(250), IN RItemID VARCHAR(250), IN ItemID VARCHAR(250), IN ColorID VARCHAR(250),
     IN SizeID VARCHAR(250), IN iPR TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
@@ -14,7 +14,7 @@ BEGIN
     CREATE TEMPORARY TABLE PM_tmpOut AS
     SELECT q.MRowID, q.RequestID AS PRID, q.RequestDate, q.BranchID, q.DepartID, q.StaffID, q.Memo1, q.CreatorID, d.RowID, d.DevDate, d.ItemID,
            IFNULL(c.ItemName1, '') AS ItemName1, d.ColorID, d.SizeID, IFNULL(c.UMID1, '') AS UMID1, d.QtyUM1, IFNULL(k.QtyOrd, 0) AS QtyOrd,
-           d.QtyUM1 - IFNULL(k.QtyOrd, 0) AS QtyBal, IFNULL(s.OrderID, '') AS SOID
+           d.QtyUM1 - IFNULL(k.QtyOrd, 0) AS QtyBal, d.QtyUM1 - IFNULL(k.QtyOrd, 0) AS QtyUM1RI, IFNULL(s.OrderID, '') AS SOID
       FROM PM_tblRequest q JOIN PM_tblRequestItem d ON d.MRowID = q.MRowID
       LEFT JOIN CL_tblItemList c ON c.ItemID = d.ItemID LEFT JOIN SM_tblOrder s ON s.MRowID = d.SOMRowID
       LEFT JOIN (SELECT i.PRDRowID, SUM(i.QtyUM1) AS QtyOrd FROM PM_tblOrderItem i WHERE i.PRDRowID <> '' GROUP BY i.PRDRowID) k ON k.PRDRowID = d.RowID
@@ -28,7 +28,7 @@ BEGIN
     CALL PM_spReport_Output(OutputName, 'PM_tmpPRTrial', IsReturn);
 END //
 
--- Bảng kê phiếu so sánh giá: iPC as iPR; the sales order, product (its sales order line's item, else its own), colour and size of the
+-- Bảng kê phiếu so sánh giá: iPC as iPR (EntryID the comparison a row opens); the sales order, product (its sales order line's item, else its own), colour and size of the
 -- request line compared.
 CREATE PROCEDURE PM_rptPRcomp(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN SOID VARCHAR(250), IN PRID VARCHAR(250),
     IN PCID VARCHAR(250), IN CreatorID VARCHAR(250), IN RItemID VARCHAR(250), IN ItemID VARCHAR(250), IN ColorID VARCHAR(250),
@@ -36,7 +36,7 @@ CREATE PROCEDURE PM_rptPRcomp(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 
 BEGIN
     DROP TEMPORARY TABLE IF EXISTS PM_tmpOut;
     CREATE TEMPORARY TABLE PM_tmpOut AS
-    SELECT p.MRowID, p.EntryID AS PCID, p.EntryDate, p.BranchID, p.Memo1, p.CreatorID, IFNULL(q.RequestID, '') AS PRID, r.ItemID,
+    SELECT p.MRowID, p.EntryID AS PCID, p.EntryID, p.EntryDate, p.BranchID, p.Memo1, p.CreatorID, IFNULL(q.RequestID, '') AS PRID, r.ItemID,
            IFNULL(c.ItemName1, '') AS ItemName1, r.ColorID, r.SizeID, d.UMID, d.QtyUM, d.iVendorGet, d.Vendor0ID, d.Unit0Cost, d.Vendor1ID,
            d.Unit1Cost, d.Vendor2ID, d.Unit2Cost, d.Vendor3ID, d.Unit3Cost, d.Remark
       FROM PM_tblCompare p JOIN PM_tblCompareItem d ON d.MRowID = p.MRowID
@@ -79,7 +79,8 @@ CREATE PROCEDURE PM_rptPOparent(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date
 BEGIN
     DROP TEMPORARY TABLE IF EXISTS PM_tmpOut;
     CREATE TEMPORARY TABLE PM_tmpOut AS
-    SELECT o.MRowID, o.OrderID AS POID, o.OrderDate, o.ObjectID, IFNULL(b.ObjectName1, '') AS ObjectName1, o.Memo1, o.CreatorID, o.CreatedDate,
+    SELECT o.MRowID, o.OrderID AS POID, o.OrderID, o.OrderDate, o.ObjectID, IFNULL(b.ObjectName1, '') AS ObjectName1, o.Memo1, o.CreatorID,
+           o.CreatedDate,
            d.RowID, d.ItemID, IFNULL(c.ItemName1, '') AS ItemName1, d.ColorID, d.SizeID, d.UMID, IFNULL(u.UMName1, d.UMID) AS UMName,
            d.QtyUM AS QtyUMPOM, IFNULL(k.QtyUM, 0) AS QtyUMPOP, d.QtyUM - IFNULL(k.QtyUM, 0) AS QtyUMPOR, IFNULL(c.UMID1, '') AS UM1Name,
            d.QtyUM1 AS QtyUM1POM, IFNULL(k.QtyUM1, 0) AS QtyUM1POP, d.QtyUM1 - IFNULL(k.QtyUM1, 0) AS QtyUM1POR, IFNULL(c.UMID2, '') AS UM2Name,

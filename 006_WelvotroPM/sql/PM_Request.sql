@@ -176,19 +176,25 @@ END //
 -- Deadline is its sales order line's (SODRowID) delivery limit, or none (9999-12-31).
 CREATE PROCEDURE PM_spRequestItem_Load(IN UserID VARCHAR(20), IN MRowID VARCHAR(20), IN IsTemp BOOLEAN)
 BEGIN
-    SELECT i.RowID, i.MRowID, i.SOMRowID, i.MPMRowID, i.IPMRowID, i.SODRowID, '' AS SOID, '' AS MPID, '' AS IPID, i.DevDate,
+    SELECT i.RowID, i.MRowID, i.SOMRowID, i.MPMRowID, i.IPMRowID, i.SODRowID, IFNULL(so.OrderID, '') AS SOID,
+           IFNULL(mp.MasterID, '') AS MPID, IFNULL(ip.MasterID, '') AS IPID, i.DevDate,
            i.StoreID, i.ItemID, c.ItemName1, i.ColorID, i.SizeID, i.AbcID, c.UMID, c.UMID1, c.UMID2, c.UMID3, c.Factor, c.Factor1,
            c.Factor3, c.iDecUM, c.iDecUM1, c.iDecUM2, c.iDecUM3, c.iItem, i.MarginPer, i.QtyUM1, i.QtyUM2, i.QtyUM3, i.QtyUM1 AS QtyUM1RM,
            i.CostUM1, i.CostAmt, i.Remark1, i.Remark2, i.SignalID, i.ToolsID, i.iRow, '' AS FrameID, 0 AS iLocked, '' AS ViewI3ID,
            CAST(IFNULL(l.LtdDate, '9999-12-31') AS DATE) AS Deadline
       FROM PM_tblRequestItem i LEFT JOIN CL_tblItemList c ON c.ItemID = i.ItemID LEFT JOIN SM_tblOrderItem l ON l.RowID = i.SODRowID
+      LEFT JOIN SM_tblOrder so ON so.MRowID = i.SOMRowID LEFT JOIN MM_tblMaster mp ON mp.MRowID = i.MPMRowID
+      LEFT JOIN IM_tblMaster ip ON ip.MRowID = i.IPMRowID
      WHERE NOT IFNULL(IsTemp, 0) AND i.MRowID = MRowID
     UNION ALL
-    SELECT t.RowID, t.MRowID, t.SOMRowID, t.MPMRowID, t.IPMRowID, t.SODRowID, '', '', '', t.DevDate, t.StoreID, t.ItemID, c.ItemName1,
+    SELECT t.RowID, t.MRowID, t.SOMRowID, t.MPMRowID, t.IPMRowID, t.SODRowID, IFNULL(so.OrderID, ''), IFNULL(mp.MasterID, ''),
+           IFNULL(ip.MasterID, ''), t.DevDate, t.StoreID, t.ItemID, c.ItemName1,
            t.ColorID, t.SizeID, t.AbcID, c.UMID, c.UMID1, c.UMID2, c.UMID3, c.Factor, c.Factor1, c.Factor3, c.iDecUM, c.iDecUM1,
            c.iDecUM2, c.iDecUM3, c.iItem, t.MarginPer, t.QtyUM1, t.QtyUM2, t.QtyUM3, t.QtyUM1, t.CostUM1, t.CostAmt, t.Remark1,
            t.Remark2, t.SignalID, '', t.iRow, '', 0, '', CAST(IFNULL(l.LtdDate, '9999-12-31') AS DATE)
       FROM PM_tmpRequestItem t LEFT JOIN CL_tblItemList c ON c.ItemID = t.ItemID LEFT JOIN SM_tblOrderItem l ON l.RowID = t.SODRowID
+      LEFT JOIN SM_tblOrder so ON so.MRowID = t.SOMRowID LEFT JOIN MM_tblMaster mp ON mp.MRowID = t.MPMRowID
+      LEFT JOIN IM_tblMaster ip ON ip.MRowID = t.IPMRowID
      WHERE IFNULL(IsTemp, 0) AND t.SessionID = MRowID AND t.IsDel = 0
      ORDER BY iRow;
 END //

@@ -128,7 +128,7 @@ BEGIN
            d.OrglAmt, d.BaseAmt, d.PercentDis, d.OrglAmtDis, d.BaseAmtDis, d.OrglAmtBefVat, d.BaseAmtBefVat, d.VatID, d.OrglAmtVat,
            d.BaseAmtVat, d.OrglAmtBefVat + d.OrglAmtVat AS OrglAmtAftVat, d.BaseAmtBefVat + d.BaseAmtVat AS BaseAmtAftVat, d.StoreID,
            d.LocalID, d.IvmAcctID, d.OffAcctID, d.SaleAcctID, d.DisAcctID, d.ProjID, d.SignalID, '' AS FrameID, 0 AS iLocked,
-           CAST(d.IsScale AS SIGNED) AS IsScale, CAST(d.IsFixed AS SIGNED) AS IsFixed, CAST(d.IsGift AS SIGNED) AS IsGift, d.RdRowID,
+           IFNULL(s.OrderID, '') AS SOID, CAST(d.IsScale AS SIGNED) AS IsScale, CAST(d.IsFixed AS SIGNED) AS IsFixed, CAST(d.IsGift AS SIGNED) AS IsGift, d.RdRowID,
            d.CostUM1, d.CostUM2, d.CostAmt, d.Remark1, d.Remark2, d.Label, d.iRow
       FROM (SELECT t.RowID, t.MRowID, t.SOMRowID, t.SODRowID, t.IRSRowID, t.SIMRowID, t.ItemID, t.ColorID, t.SizeID, t.AbcID, t.LotID,
                    t.IdentityID, t.UMID, t.QtyUM, t.QtyUM1, t.QtyUM2, t.QtyUM3, t.UnitUM, t.OrglAmt, t.BaseAmt, t.PercentDis, t.OrglAmtDis,
@@ -144,7 +144,7 @@ BEGIN
                    o.IsGift, o.RdRowID, o.CostUM1, o.CostUM2, o.CostAmt, IFNULL(b.Remark1, ''), IFNULL(b.Remark2, ''), IFNULL(b.Label, ''), o.iRow
               FROM SM_tblDeliveryItem o LEFT JOIN SM_tblDeliverySub b ON b.RowID = o.RowID
              WHERE NOT IsTemp AND o.MRowID = MRowID) d
-      LEFT JOIN CL_tblItemList i ON i.ItemID = d.ItemID
+      LEFT JOIN CL_tblItemList i ON i.ItemID = d.ItemID LEFT JOIN SM_tblOrder s ON s.MRowID = d.SOMRowID
      ORDER BY d.iRow;
 END //
 

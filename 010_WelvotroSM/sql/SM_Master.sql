@@ -122,7 +122,7 @@ BEGIN
            IFNULL(c.Factor3, 1) AS Factor3, IFNULL(c.UMID, '') AS UMID, IFNULL(c.Factor, 1) AS Factor, IFNULL(c.iDecUM, 0) AS iDecUM,
            IFNULL(c.iDecUM1, 0) AS iDecUM1, IFNULL(c.iDecUM2, 0) AS iDecUM2, IFNULL(c.iDecUM3, 0) AS iDecUM3, IFNULL(o.QtyUM1, 0) AS SOQtyUM1, d.DevDate, d.QtyUM1, d.QtyUM2, d.QtyUM3, d.ContNo,
            d.Remark1, d.Remark2, d.iRow, d.QtyUM1 * IFNULL(o.UnitUM, 0) AS OrglAmt, d.QtyUM1 * IFNULL(o.UnitUM, 0) * IFNULL(s.OrglRate, 1) AS BaseAmt,
-           0 AS T07R
+           0 AS T07R, 0 AS iLocked
       FROM (SELECT t.RowID, '' AS MRowID, t.SOMRowID, t.SODRowID, t.DevDate, t.QtyUM1, t.QtyUM2, t.QtyUM3, t.ContNo, t.Remark1, t.Remark2, t.iRow
               FROM SM_tblMasterTmp t WHERE IsTemp AND t.SessionID = MRowID
             UNION ALL

@@ -99,10 +99,11 @@ BEGIN
     CALL SM_spReport_Lines(SessionID, Date1, Date2, ObjectID, StaffID, '', '', ItemGrpID, ItemID, '', '', iData, iObject, IsGift, 0, IsBranch);
     DROP TEMPORARY TABLE IF EXISTS SM_tmpOut;
     CREATE TEMPORARY TABLE SM_tmpOut AS
-    SELECT l.StaffID, MAX(l.StaffName) AS StaffName, l.ObjectID, MAX(l.ObjectName1) AS ObjectName1, l.ItemID, MAX(l.ItemName1) AS ItemName1,
+    SELECT l.TransID, l.DocumentID, l.StaffID, MAX(l.StaffName) AS StaffName, l.ObjectID, MAX(l.ObjectName1) AS ObjectName1, l.ItemID,
+           MAX(l.ItemName1) AS ItemName1,
            MAX(l.ItemGrpID) AS ItemGrpID, SUM(l.QtyUM1) AS QtyUM1, SUM(l.BaseAmt) AS BaseAmt, SUM(l.BaseAmtDis) AS BaseAmtDis,
            SUM(l.BaseAmtBefVat) AS BaseAmtBefVat, SUM(l.BaseAmtVat) AS BaseAmtVat, SUM(l.BaseAmtAftVat) AS BaseAmtAftVat
-      FROM SM_tmpLine l GROUP BY l.StaffID, l.ObjectID, l.ItemID ORDER BY l.StaffID, l.ObjectID, l.ItemID;
+      FROM SM_tmpLine l GROUP BY l.StaffID, l.ObjectID, l.ItemID, l.TransID, l.DocumentID ORDER BY l.StaffID, l.ObjectID, l.ItemID, l.DocumentID;
     CALL SM_spReport_Output(OutputName, 'SM_tmp41Staff,SM_tmp11Journal2', IsReturn);
 END //
 
@@ -120,7 +121,8 @@ BEGIN
     CALL SM_spReport_Output(OutputName, 'SM_tmp42Deliver', IsReturn);
 END //
 
--- Phân tích bán hàng: each customer's and item's revenue, cost of goods and margin.
+-- Phân tích bán hàng: each customer's and item's revenue, cost of goods and margin, a row a document (TransID, DocumentID: the one a row
+-- opens).
 CREATE PROCEDURE SM_rpt59Analysis(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN ObjectID VARCHAR(250), IN StaffID VARCHAR(250),
     IN StoreID VARCHAR(250), IN ItemGrpID VARCHAR(250), IN ItemID VARCHAR(250), IN ColorID VARCHAR(250), IN SizeID VARCHAR(250),
     IN iData TINYINT, IN iObject TINYINT, IN IsDebtObj BOOLEAN, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN IsAdmin BOOLEAN,
@@ -129,9 +131,9 @@ BEGIN
     CALL SM_spReport_Lines(SessionID, Date1, Date2, ObjectID, StaffID, '', StoreID, ItemGrpID, ItemID, ColorID, SizeID, iData, iObject, 1, IsDebtObj, IsBranch);
     DROP TEMPORARY TABLE IF EXISTS SM_tmpOut;
     CREATE TEMPORARY TABLE SM_tmpOut AS
-    SELECT l.ObjectID, MAX(l.ObjectName1) AS ObjectName1, l.ItemID, MAX(l.ItemName1) AS ItemName1, MAX(l.ItemGrpID) AS ItemGrpID,
-           SUM(l.QtyUM1) AS QtyUM1, SUM(l.BaseAmtBefVat) AS BaseAmtBefVat, SUM(l.CostAmt) AS CostAmt, SUM(l.BaseAmtBefVat - l.CostAmt) AS ProfitAmt
-      FROM SM_tmpLine l GROUP BY l.ObjectID, l.ItemID ORDER BY l.ObjectID, l.ItemID;
+    SELECT l.TransID, l.DocumentID, l.ObjectID, MAX(l.ObjectName1) AS ObjectName1, l.ItemID, MAX(l.ItemName1) AS ItemName1,
+           MAX(l.ItemGrpID) AS ItemGrpID, SUM(l.QtyUM1) AS QtyUM1, SUM(l.BaseAmtBefVat) AS BaseAmtBefVat, SUM(l.CostAmt) AS CostAmt, SUM(l.BaseAmtBefVat - l.CostAmt) AS ProfitAmt
+      FROM SM_tmpLine l GROUP BY l.ObjectID, l.ItemID, l.TransID, l.DocumentID ORDER BY l.ObjectID, l.ItemID, l.DocumentID;
     CALL SM_spReport_Output(OutputName, 'SM_tmp59Analysis1,SM_tmp59Analysis2', IsReturn);
 END //
 

@@ -100,7 +100,7 @@ BEGIN
     CALL SM_spReport_Output(OutputName, 'SM_tmp61Trial2', 0);
     CALL SM_spReport_Orders(SessionID, Date1, Date2, SOID, CreatorID, ObjectID, '', '', ItemGrpID, ItemID, ColorID, SizeID, iSO, iObject, IsBranch);
     CREATE TEMPORARY TABLE SM_tmpOut AS
-    SELECT l.MRowID, l.SOID, l.OrderDate, l.ObjectID, l.ObjectName1, l.RowID, l.ItemID, l.ItemName1, l.UMID, l.QtyUM1 AS QtyUMSOM,
+    SELECT l.MRowID, l.SOID, l.SOID AS OrderID, l.OrderDate, l.ObjectID, l.ObjectName1, l.RowID, l.ItemID, l.ItemName1, l.UMID, l.QtyUM1 AS QtyUMSOM,
            IFNULL(k.QtyUM1, 0) AS QtyUMSOP, l.QtyUM1 - IFNULL(k.QtyUM1, 0) AS QtyUMSOR
       FROM SM_tmpLine l LEFT JOIN (SELECT d.SODRowID, SUM(d.QtyUM1) AS QtyUM1 FROM SM_tblOrderItem d WHERE d.SODRowID <> '' GROUP BY d.SODRowID) k ON k.SODRowID = l.RowID
      WHERE l.IsParent
@@ -108,16 +108,16 @@ BEGIN
     CALL SM_spReport_Output(OutputName, 'SM_tmp65Parent1,SM_tmp65Parent2', 1);
 END //
 
--- Đơn hàng: kết thúc đơn hàng: the closed orders (iSO 1 dated up to Date2, 2 dated Date1..Date2, else any date), each line with what
--- was delivered of it.
+-- Đơn hàng: kết thúc đơn hàng: the orders of the status option (iSO as SM_spReport_Orders': 1 not closed and dated up to Date2, 2 dated
+-- Date1..Date2, 3 not closed, 0 the order typed), each line with what was delivered of it.
 CREATE PROCEDURE SM_rpt66Closed(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN SOID VARCHAR(250), IN CreatorID VARCHAR(250),
     IN ObjectID VARCHAR(250), IN RItemID VARCHAR(250), IN iSO TINYINT, IN iObject TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN,
     IN IsAdmin BOOLEAN, IN LoginID VARCHAR(50), IN MenuID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
-    CALL SM_spReport_Orders(SessionID, Date1, Date2, SOID, CreatorID, ObjectID, '', '', '', '', '', '', IF(iSO = 2, 2, 0), iObject, IsBranch);
+    CALL SM_spReport_Orders(SessionID, Date1, Date2, SOID, CreatorID, ObjectID, '', '', '', '', '', '', iSO, iObject, IsBranch);
     DROP TEMPORARY TABLE IF EXISTS SM_tmpOut;
     CREATE TEMPORARY TABLE SM_tmpOut AS
-    SELECT l.* FROM SM_tmpLine l WHERE l.iClosed <> 0 AND PM_fnPick(SessionID, 'CLIR', RItemID, l.ItemID) AND (IFNULL(iSO, 1) <> 1 OR l.OrderDate <= Date2)
+    SELECT l.* FROM SM_tmpLine l WHERE PM_fnPick(SessionID, 'CLIR', RItemID, l.ItemID)
      ORDER BY l.OrderDate, l.SOID, l.RowID;
     CALL SM_spReport_Output(OutputName, 'SM_tmp66Closed', IsReturn);
 END //
@@ -168,16 +168,18 @@ BEGIN
 END //
 
 -- Yêu cầu triển khai SX: tình trạng lập KHTK: each master plan line (iSM 1 not closed and dated up to Date2, 2 dated Date1..Date2, 3 not
--- closed), what production's master plans took of it (MM_tblMasterR by SMMRowID and SODRowID) and what is left to plan.
+-- closed), what production's master plans took of it (MM_tblMasterR by SMMRowID and SODRowID), in percent (ProgrSM), and what is left to
+-- plan; MasterID the plan a row opens.
 CREATE PROCEDURE SM_rpt71Trial(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN SMID VARCHAR(250), IN ItemGrpID VARCHAR(250),
     IN ItemID VARCHAR(250), IN ColorID VARCHAR(250), IN SizeID VARCHAR(250), IN iSM TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN,
     IN OutputName VARCHAR(100))
 BEGIN
     DROP TEMPORARY TABLE IF EXISTS SM_tmpOut;
     CREATE TEMPORARY TABLE SM_tmpOut AS
-    SELECT m.MRowID, m.MasterID AS SMID, m.MasterDate, m.AssigneeID, m.Memo1, IFNULL(r.OrderID, '') AS SOID, IFNULL(r.ObjectID, '') AS ObjectID,
-           IFNULL(d.ItemID, '') AS ItemID, IFNULL(c.ItemName1, '') AS ItemName1, IFNULL(c.ItemGrpID, '') AS ItemGrpID, IFNULL(d.ColorID, '') AS ColorID,
-           IFNULL(d.SizeID, '') AS SizeID, i.DevDate, i.QtyUM1, IFNULL(k.QtyUM1, 0) AS QtyMM, i.QtyUM1 - IFNULL(k.QtyUM1, 0) AS QtyLeft
+    SELECT m.MRowID, m.MasterID AS SMID, m.MasterID, m.MasterDate, m.AssigneeID, m.Memo1, IFNULL(r.OrderID, '') AS SOID,
+           IFNULL(r.ObjectID, '') AS ObjectID, IFNULL(d.ItemID, '') AS ItemID, IFNULL(c.ItemName1, '') AS ItemName1, IFNULL(c.ItemGrpID, '') AS ItemGrpID, IFNULL(d.ColorID, '') AS ColorID,
+           IFNULL(d.SizeID, '') AS SizeID, i.DevDate, i.QtyUM1, IFNULL(k.QtyUM1, 0) AS QtyMM, i.QtyUM1 - IFNULL(k.QtyUM1, 0) AS QtyLeft,
+           IF(i.QtyUM1 = 0, 100, ROUND(IFNULL(k.QtyUM1, 0) * 100 / i.QtyUM1, 2)) AS ProgrSM
       FROM SM_tblMaster m JOIN SM_tblMasterItem i ON i.MRowID = m.MRowID LEFT JOIN SM_tblOrder r ON r.MRowID = i.SOMRowID
       LEFT JOIN SM_tblOrderItem d ON d.RowID = i.SODRowID LEFT JOIN CL_tblItemList c ON c.ItemID = d.ItemID
       LEFT JOIN (SELECT x.SMMRowID, x.SODRowID, SUM(x.QtyUM1) AS QtyUM1 FROM MM_tblMasterR x GROUP BY x.SMMRowID, x.SODRowID) k

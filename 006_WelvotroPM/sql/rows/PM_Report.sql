@@ -3,6 +3,7 @@ INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly, IsCount, IsFilterRow, 
 ('PM15', N'Bảng kê trả lại hàng mua', 1, 0, 1, 0, 1),
 ('PM29', N'Bảng tính giá mua hàng', 1, 0, 1, 0, 1),
 ('PM83', N'Đơn đặt hàng: Phiếu mua hàng', 1, 0, 1, 0, 1),
+('PM84', N'Đơn đặt hàng: Lịch hẹn nhận hàng', 1, 0, 1, 0, 1),
 ('PM85', N'Đơn đặt hàng tổng: Tình trạng đặt hàng', 1, 0, 1, 0, 1),
 ('PM89', N'Đánh giá năng lực nhà cung cấp', 1, 0, 1, 0, 1);
 INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex, IsSum, IsAllowEdit, IsVisible) VALUES
@@ -78,11 +79,31 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('PM85', 'ItemName1', 'ItemName1', N'Tên mặt hàng', 90, 4, 0, '', 15, 0, 0, 1),
 ('PM85', 'CreatorID', 'CreatorID', N'Người tạo', 90, 4, 0, '', 16, 0, 0, 1),
 ('PM85', 'CreatedDate', 'CreatedDate', N'Ngày tạo', 100, 3, 0, '', 17, 0, 0, 1),
-('PM89', 'QtyUMPIC', 'QtyUMPIC', N'QtyUMPIC', 100, 2, 0, 'Q', 0, 1, 0, 1),
-('PM89', 'iDelivery', 'iDelivery', N'iDelivery', 100, 2, 0, 'Q', 1, 1, 0, 1),
-('PM89', 'iReturnQty', 'iReturnQty', N'iReturnQty', 100, 2, 0, 'Q', 2, 1, 0, 1),
-('PM89', 'iReturnPer', 'iReturnPer', N'iReturnPer', 100, 2, 0, 'N2', 3, 0, 0, 1),
-('PM89', 'iMissQty', 'iMissQty', N'iMissQty', 100, 2, 0, 'Q', 4, 1, 0, 1),
-('PM89', 'iMissPer', 'iMissPer', N'iMissPer', 100, 2, 0, 'N2', 5, 0, 0, 1),
-('PM89', 'iOverDue', 'iOverDue', N'iOverDue', 100, 2, 0, 'Q', 6, 1, 0, 1),
-('PM89', 'iOverPer', 'iOverPer', N'iOverPer', 100, 2, 0, 'N2', 7, 0, 0, 1);
+('PM89', 'ObjectID', 'ObjectID', N'Nhà cung cấp', 90, 4, 0, '', 0, 0, 0, 1),
+('PM89', 'ObjectName1', 'ObjectName1', N'Tên nhà cung cấp', 200, 4, 0, '', 1, 0, 0, 1),
+('PM89', 'QtyUMPO', 'QtyUMPO', N'SL đặt hàng', 100, 2, 0, 'Q', 2, 1, 0, 1),
+('PM89', 'QtyUMPIC', 'QtyUMPIC', N'QtyUMPIC', 100, 2, 0, 'Q', 3, 1, 0, 1),
+('PM89', 'iDelivery', 'iDelivery', N'iDelivery', 100, 2, 0, 'Q', 4, 1, 0, 1),
+('PM89', 'iReturnQty', 'iReturnQty', N'iReturnQty', 100, 2, 0, 'Q', 5, 1, 0, 1),
+('PM89', 'iReturnPer', 'iReturnPer', N'iReturnPer', 100, 2, 0, 'N2', 6, 0, 0, 1),
+('PM89', 'iMissQty', 'iMissQty', N'iMissQty', 100, 2, 0, 'Q', 7, 1, 0, 1),
+('PM89', 'iMissPer', 'iMissPer', N'iMissPer', 100, 2, 0, 'N2', 8, 0, 0, 1),
+('PM89', 'iOverDue', 'iOverDue', N'iOverDue', 100, 2, 0, 'Q', 9, 1, 0, 1),
+('PM89', 'iOverPer', 'iOverPer', N'iOverPer', 100, 2, 0, 'N2', 10, 0, 0, 1);
+-- PM84's order lines beside its day columns (JS_BandLayout.DateColAdd adds those).
+INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex, IsSum, IsAllowEdit, IsVisible) VALUES
+('PM84', 'POID', 'POID', N'Số đơn hàng', 100, 4, 0, '', 0, 0, 0, 1), ('PM84', 'OrderDate', 'OrderDate', N'Ngày', 80, 3, 0, '', 1, 0, 0, 1),
+('PM84', 'ObjectID', 'ObjectID', N'Nhà cung cấp', 90, 4, 0, '', 2, 0, 0, 1),
+('PM84', 'ObjectName1', 'ObjectName1', N'Tên nhà cung cấp', 200, 4, 0, '', 3, 0, 0, 1),
+('PM84', 'ItemID', 'ItemID', N'Mặt hàng', 90, 4, 0, '', 4, 0, 0, 1), ('PM84', 'ItemName1', 'ItemName1', N'Tên mặt hàng', 200, 4, 0, '', 5, 0, 0, 1),
+('PM84', 'ColorID', 'ColorID', N'Màu', 60, 4, 0, '', 6, 0, 0, 1), ('PM84', 'SizeID', 'SizeID', N'Cỡ', 60, 4, 0, '', 7, 0, 0, 1),
+('PM84', 'UMName', 'UMName', N'Đvt', 60, 4, 0, '', 8, 0, 0, 1), ('PM84', 'DevDate', 'DevDate', N'Ngày giao', 80, 3, 0, '', 9, 0, 0, 1),
+('PM84', 'QtyUM', 'QtyUM', N'SL đặt', 100, 2, 0, 'Q', 10, 1, 0, 1), ('PM84', 'QtyRec', 'QtyRec', N'SL đã nhận', 100, 2, 0, 'Q', 11, 1, 0, 1),
+('PM84', 'QtyBal', 'QtyBal', N'SL còn lại', 100, 2, 0, 'Q', 12, 1, 0, 1);
+-- PM59's pivot (AP_tblPivotGrid by the menu code, as GA29's): vendor and item down, item group and document as filters, the figures.
+INSERT INTO AP_tblPivotGrid (PivotID, FieldID, FieldName, FieldType, FieldFormat, FieldWidth, PivotArea, PivotIndex, IsVisible) VALUES
+('PM59', 'ItemGrpID', N'Nhóm hàng', 4, '', 80, 2, 1, 1), ('PM59', 'DocumentID', N'Số chứng từ', 4, '', 100, 2, 2, 1),
+('PM59', 'ObjectID', N'Nhà cung cấp', 4, '', 90, 0, 3, 1), ('PM59', 'ItemID', N'Mặt hàng', 4, '', 90, 0, 4, 1),
+('PM59', 'ItemName1', N'Tên mặt hàng', 4, '', 200, 0, 5, 1), ('PM59', 'QtyUM1', N'Số lượng', 2, 'n2', 100, 3, 6, 1),
+('PM59', 'BaseAmtBefVat', N'Tiền trước thuế', 2, 'n0', 110, 3, 7, 1), ('PM59', 'BaseAmtVat', N'Tiền thuế', 2, 'n0', 110, 3, 8, 1),
+('PM59', 'BaseAmtAftVat', N'Tổng tiền', 2, 'n0', 110, 3, 9, 1);

@@ -271,3 +271,37 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('SM63', 'DocumentDate', 'DocumentDate', N'Ngày phiếu', 80, 3, 0, '', 8, 0, 0, 1),
 ('SM63', 'QtyUM1', 'QtyUM1', N'SL giao', 90, 2, 0, 'Q', 9, 1, 0, 1),
 ('SM63', 'BaseAmtBefVat', 'BaseAmtBefVat', N'Tiền hàng', 110, 2, 0, 'B', 10, 1, 0, 1);
+-- The row menu of the order list (SO) and of SM61's grid, which reads the same menu ID: the reports that SO's MenuClick prints for the
+-- row, the norms' material needs (SMMP), MM's reports of the order, and SM61's closing of the ticked orders (SOCL; SO hides it, SM61
+-- shows it alone).
+INSERT INTO AP_tblGridMenu (GridID, MenuID, LangID, MenuText, iRow, IsGroup) VALUES
+('SO', 'SM61', 'VN', N'Đơn hàng: Tình trạng giao hàng', 1, 0), ('SO', 'SM62', 'VN', N'Tiến độ triển khai (chi tiết)', 2, 0),
+('SO', 'SM67', 'VN', N'Tiến độ triển khai (tổng hợp)', 3, 0), ('SO', 'SM63', 'VN', N'Đơn hàng: Phiếu giao hàng', 4, 0),
+('SO', 'SM65', 'VN', N'Tình trạng đơn hàng tổng', 5, 0), ('SO', 'SM66', 'VN', N'Đơn hàng: Báo cáo kết thúc đơn hàng', 6, 0),
+('SO', 'SM72', 'VN', N'Đơn hàng yêu cầu triển khai SX', 7, 0), ('SO', 'SMMP', 'VN', N'Hoạch định nhu cầu (SX)', 8, 0),
+('SO', 'MM81', 'VN', N'Lệnh SX/GC: Tình trạng thực hiện', 9, 0), ('SO', 'MM82', 'VN', N'Lệnh SX/GC: Tình trạng nguyên liệu', 10, 0),
+('SO', 'MM88', 'VN', N'Lệnh SX/GC: Báo cáo kết thúc', 11, 0), ('SO', 'MM89', 'VN', N'Lệnh SX/GC: Cân đối sản xuất', 12, 0),
+('SO', 'SOCL', 'VN', N'Đóng đơn hàng', 13, 0),
+('SO', 'SM61', 'EG', 'Sales order: delivery status', 1, 0), ('SO', 'SM62', 'EG', 'Implementation progress (detail)', 2, 0),
+('SO', 'SM67', 'EG', 'Implementation progress (summary)', 3, 0), ('SO', 'SM63', 'EG', 'Sales order: delivery notes', 4, 0),
+('SO', 'SM65', 'EG', 'Parent order status', 5, 0), ('SO', 'SM66', 'EG', 'Sales order: closing report', 6, 0),
+('SO', 'SM72', 'EG', 'Orders requested for production', 7, 0), ('SO', 'SMMP', 'EG', 'Material requirements (production)', 8, 0),
+('SO', 'MM81', 'EG', 'Production order: progress', 9, 0), ('SO', 'MM82', 'EG', 'Production order: materials', 10, 0),
+('SO', 'MM88', 'EG', 'Production order: closing report', 11, 0), ('SO', 'MM89', 'EG', 'Production order: balance', 12, 0),
+('SO', 'SOCL', 'EG', 'Close the order', 13, 0);
+-- SM73's plan lines beside its day columns (JS_BandLayout.DateColAdd adds those).
+INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly, IsCount, IsFilterRow, IsGroupPanel, IsShowFooter) VALUES
+('SM73', N'Kế hoạch giao hàng', 1, 0, 1, 0, 1);
+INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex, IsSum, IsAllowEdit, IsVisible) VALUES
+('SM73', 'SMID', 'SMID', N'Số kế hoạch', 100, 4, 0, '', 0, 0, 0, 1), ('SM73', 'MasterDate', 'MasterDate', N'Ngày', 80, 3, 0, '', 1, 0, 0, 1),
+('SM73', 'SOID', 'SOID', N'Đơn hàng', 100, 4, 0, '', 2, 0, 0, 1), ('SM73', 'ObjectID', 'ObjectID', N'Khách hàng', 90, 4, 0, '', 3, 0, 0, 1),
+('SM73', 'ObjectName1', 'ObjectName1', N'Tên khách hàng', 200, 4, 0, '', 4, 0, 0, 1),
+('SM73', 'ItemID', 'ItemID', N'Mặt hàng', 90, 4, 0, '', 5, 0, 0, 1), ('SM73', 'ItemName1', 'ItemName1', N'Tên mặt hàng', 200, 4, 0, '', 6, 0, 0, 1),
+('SM73', 'QtyUM1', 'QtyUM1', N'Số lượng', 100, 2, 0, 'Q', 7, 1, 0, 1);
+-- SM59's pivot (AP_tblPivotGrid by the menu code, as GA29's): customer and item down, item group and document as filters, the figures.
+INSERT INTO AP_tblPivotGrid (PivotID, FieldID, FieldName, FieldType, FieldFormat, FieldWidth, PivotArea, PivotIndex, IsVisible) VALUES
+('SM59', 'ItemGrpID', N'Nhóm hàng', 4, '', 80, 2, 1, 1), ('SM59', 'DocumentID', N'Số chứng từ', 4, '', 100, 2, 2, 1),
+('SM59', 'ObjectID', N'Khách hàng', 4, '', 90, 0, 3, 1), ('SM59', 'ObjectName1', N'Tên khách hàng', 4, '', 200, 0, 4, 1),
+('SM59', 'ItemID', N'Mặt hàng', 4, '', 90, 0, 5, 1), ('SM59', 'ItemName1', N'Tên mặt hàng', 4, '', 200, 0, 6, 1),
+('SM59', 'QtyUM1', N'Số lượng', 2, 'n2', 100, 3, 7, 1), ('SM59', 'BaseAmtBefVat', N'Doanh thu', 2, 'n0', 110, 3, 8, 1),
+('SM59', 'CostAmt', N'Giá vốn', 2, 'n0', 110, 3, 9, 1), ('SM59', 'ProfitAmt', N'Lãi gộp', 2, 'n0', 110, 3, 10, 1);

@@ -31,3 +31,6 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('SMLMT', 'OrderID', 'OrderID', N'Đơn hàng', 100, 4, 0, '', 0, 0, 0, 1), ('SMLMT', 'ItemID', 'ItemID', N'Mặt hàng', 120, 4, 0, '', 1, 0, 0, 1),
 ('SMLMT', 'ItemName1', 'ItemName1', N'Tên mặt hàng', 200, 4, 0, '', 2, 0, 0, 1), ('SMLMT', 'SOQtyUM1', 'SOQtyUM1', N'SL đơn hàng', 90, 2, 0, 'Q', 3, 0, 0, 1),
 ('SMLMT', 'QtyUM1', 'QtyUM1', N'SL kế hoạch', 90, 2, 0, 'Q', 4, 0, 0, 1);
+-- The row menu of the master plan list (SM): the plan's print that its MenuClick runs.
+INSERT INTO AP_tblGridMenu (GridID, MenuID, LangID, MenuText, iRow, IsGroup) VALUES
+('SM', 'SM71', 'VN', N'Yêu cầu triển khai SX: Tình trạng lập KHTK', 1, 0), ('SM', 'SM71', 'EG', 'Production request: planning status', 1, 0);
