@@ -251,7 +251,10 @@ Public Class PMTests
     <Fact>
     Public Sub Receipt_EditingASavedLinesCostSavesIt()
         Clear()
-        Dim receipt = SavedDoc("PI", 5D, 20000D)
+        Using Session.Answer(DialogResult.Cancel)
+            Session.Press(NewReceipt("PI", 5D, 20000D), "btnSave")
+        End Using
+        Dim receipt = Rows("SELECT MRowID FROM GA_tblEntry WHERE ObjectID = '" & Vendor & "'")(0)
         Dim screen = Session.Open("PI")
         Pick(screen, "MRowID", receipt)
         Session.Press(screen, "btnEdit")

@@ -78,7 +78,7 @@ ALTER TABLE PM_tmpReceiveItem ADD SessionID VARCHAR(20) NOT NULL FIRST, ADD IsDe
 DELIMITER //
 
 -- The documents of TransID (PV, PT: also the receipts that an invoice bills or a return takes back) that Where (alias G = the
--- document) selects, with the fields the header binds and the lines' totals.
+-- document) selects, with the fields the header binds and the lines' totals; iHadPV and iInvoiced (LockInvoiced) 1 when an invoice bills it.
 CREATE PROCEDURE PM_spReceive_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
     SET @PM_TransID = TransID;
@@ -90,6 +90,7 @@ BEGIN
         'IFNULL(r.TaxImpAcctID, '''') AS TaxImpAcctID, IFNULL(r.VatImpAcctID, '''') AS VatImpAcctID, IFNULL(r.EcsAcctID, '''') AS EcsAcctID, ',
         'IFNULL(r.ProjID, '''') AS ProjID, IFNULL(r.JobID, '''') AS JobID, IFNULL(r.CostID, '''') AS CostID, IFNULL(r.IsImport, 0) AS IsImport, ',
         'IFNULL(r.IsPT, 0) AS IsPT, IFNULL(r.IsNoneVat, 0) AS IsNoneVat, IF(IFNULL(r.PVMRowID, '''') = '''', 0, 1) AS iHadPV, ',
+        'IF(IFNULL(r.PVMRowID, '''') = '''', 0, 1) AS iInvoiced, ',
         'IFNULL(v.DevTruckID, '''') AS DevTruckID, IFNULL(v.DevShipper, '''') AS DevShipper, IFNULL(v.DevReceiver, '''') AS DevReceiver, ',
         'IFNULL(v.DevDriver, '''') AS DevDriver, IFNULL(v.DevAddr, '''') AS DevAddr, IFNULL(v.DevTel, '''') AS DevTel, IFNULL(v.DevWeigh, '''') AS DevWeigh, ',
         'IFNULL(v.InvForm, '''') AS InvForm, IFNULL(v.InvSeri, '''') AS InvSeri, IFNULL(v.InvNo, '''') AS InvNo, IFNULL(v.InvDate, e.DocumentDate) AS InvDate, ',

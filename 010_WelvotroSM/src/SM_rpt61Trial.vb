@@ -324,8 +324,8 @@ Public Class SM_rpt61Trial
         If dgbGrid.CheckSelection.SelectedCount <= 0 Then Exit Sub
 
         With New AP.AP_clsEntryBar
-            ' The session ID is replaced with one built from the checked rows' MRowID, and RunClose
-            ' sends it as @SessionID.
+            ' The session ID is replaced with one built from the checked rows, and RunClose sends
+            ' it as @SessionID.
             MenuAllow.ParaFR.SessionID = AP.Func.ListPrt("SO", dgbGrid, "", "MRowID")
             If Not RunClose() Then Exit Sub
         End With
