@@ -78,7 +78,7 @@ ALTER TABLE PM_tmpReceiveItem ADD SessionID VARCHAR(20) NOT NULL FIRST, ADD IsDe
 DELIMITER //
 
 -- The documents of TransID (PV, PT: also the receipts that an invoice bills or a return takes back) that Where (alias G = the
--- document) selects, with the fields the header binds and the lines' totals.
+-- document) selects, with the fields the header binds and the lines' totals; iHadPV and iInvoiced (LockInvoiced) 1 when an invoice bills it.
 CREATE PROCEDURE PM_spReceive_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
     SET @PM_TransID = TransID;
@@ -90,6 +90,7 @@ BEGIN
         'IFNULL(r.TaxImpAcctID, '''') AS TaxImpAcctID, IFNULL(r.VatImpAcctID, '''') AS VatImpAcctID, IFNULL(r.EcsAcctID, '''') AS EcsAcctID, ',
         'IFNULL(r.ProjID, '''') AS ProjID, IFNULL(r.JobID, '''') AS JobID, IFNULL(r.CostID, '''') AS CostID, IFNULL(r.IsImport, 0) AS IsImport, ',
         'IFNULL(r.IsPT, 0) AS IsPT, IFNULL(r.IsNoneVat, 0) AS IsNoneVat, IF(IFNULL(r.PVMRowID, '''') = '''', 0, 1) AS iHadPV, ',
+        'IF(IFNULL(r.PVMRowID, '''') = '''', 0, 1) AS iInvoiced, ',
         'IFNULL(v.DevTruckID, '''') AS DevTruckID, IFNULL(v.DevShipper, '''') AS DevShipper, IFNULL(v.DevReceiver, '''') AS DevReceiver, ',
         'IFNULL(v.DevDriver, '''') AS DevDriver, IFNULL(v.DevAddr, '''') AS DevAddr, IFNULL(v.DevTel, '''') AS DevTel, IFNULL(v.DevWeigh, '''') AS DevWeigh, ',
         'IFNULL(v.InvForm, '''') AS InvForm, IFNULL(v.InvSeri, '''') AS InvSeri, IFNULL(v.InvNo, '''') AS InvNo, IFNULL(v.InvDate, e.DocumentDate) AS InvDate, ',
@@ -219,7 +220,8 @@ BEGIN
            IFNULL(c.iDecUM2, 0) AS iDecUM2, IFNULL(c.iDecUM3, 0) AS iDecUM3, IFNULL(c.VatID1, '') AS VatID1,
            q.OrglAmtBefVat + q.OrglAmtVat AS OrglAmtAftVat, q.BaseAmtBefVat + q.BaseAmtVat AS BaseAmtAftVat,
            IFNULL(p.OrderID, '') AS POID, IFNULL(s.OrderID, '') AS SOID, IFNULL(a.AbcName1, '') AS AbcName1, IFNULL(l.LotNo, '') AS LotNo,
-           IFNULL(r.DocumentID, '') AS RSID, '' AS FrameID, 0 AS iLocked
+           IFNULL(r.DocumentID, '') AS RSID, '' AS FrameID, 0 AS iLocked, IFNULL(o.SODRowID, '') AS SODRowID,
+           IFNULL(o.PCMRowID, '') AS PCMRowID
       FROM (SELECT i.* FROM PM_tblReceiveItem i WHERE NOT IFNULL(IsTemp, 0) AND i.MRowID = MRowID
             UNION ALL
             SELECT t.RowID, t.MRowID, t.SOMRowID, t.MPMRowID, t.POMRowID, t.IRSRowID, t.PIMRowID, t.PODRowID, t.ItemID, t.ColorID, t.SizeID,
@@ -231,7 +233,7 @@ BEGIN
       LEFT JOIN CL_tblItemAbc a ON a.AbcID = q.AbcID
       LEFT JOIN CL_tblItemLot l ON l.LotID = q.LotID
       LEFT JOIN PM_tblOrder p ON p.MRowID = q.POMRowID
-      LEFT JOIN SM_tblOrder s ON s.MRowID = q.SOMRowID
+      LEFT JOIN SM_tblOrder s ON s.MRowID = q.SOMRowID LEFT JOIN PM_tblOrderItem o ON o.RowID = q.PODRowID
       LEFT JOIN GA_tblEntry r ON r.MRowID = (SELECT d.MRowID FROM IM_tblRequireItem d WHERE d.RowID = q.IRSRowID AND q.IRSRowID <> '')
      ORDER BY q.iRow;
 END //

@@ -326,7 +326,7 @@ Public Class SM_rpt61Trial
         With New AP.AP_clsEntryBar
             ' The session ID is replaced with one built from the checked rows, and RunClose sends
             ' it as @SessionID.
-            MenuAllow.ParaFR.SessionID = AP.Func.ListPrt("SO", dgbGrid, "SOMRowID", "MRowID")
+            MenuAllow.ParaFR.SessionID = AP.Func.ListPrt("SO", dgbGrid, "", "MRowID")
             If Not RunClose() Then Exit Sub
         End With
         ' The alert shows only when RunClose reports success.
