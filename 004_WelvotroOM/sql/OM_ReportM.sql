@@ -95,6 +95,7 @@ END //
 -- (any store); with what the vendor's orders of the period need of it by their norms (QtyOO), the movements of the period as in
 -- OM_rptMaterialTrial and the moves between orders (QtyOM: moved in less moved out; nothing by vendor), what the vendor holds at Date2
 -- (QtyEnd) and what is still to send for those orders (QtyLeft = QtyOO - sent net, moved in counted as sent).
+-- TransID (OO) is the screen that a row's double-click opens on its order MOID.
 CREATE PROCEDURE OM_rptCompareM(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN ObjectID VARCHAR(50), IN MOID VARCHAR(50),
     IN StoreID VARCHAR(50), IN iStore TINYINT, IN iReport TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
@@ -112,7 +113,7 @@ BEGIN
                    OR (ObjectID = '<Listed>' AND o.ObjectID IN (SELECT p.PrintID FROM CZ_tblPrintListed p WHERE p.SessionID = SessionID AND p.ListID = 'CLO'))));
     DROP TEMPORARY TABLE IF EXISTS OM_tmpOut;
     CREATE TEMPORARY TABLE OM_tmpOut AS
-    SELECT IF(IsBranch, m.BranchID, '') AS BranchID, m.ObjectID, m.ObjectName1, IF(ByOrder, m.MOID, '') AS MOID, m.MItemID, m.ItemName1,
+    SELECT 'OO' AS TransID, IF(IsBranch, m.BranchID, '') AS BranchID, m.ObjectID, m.ObjectName1, IF(ByOrder, m.MOID, '') AS MOID, m.MItemID, m.ItemName1,
            m.MColorID, m.MSizeID, m.UMID1, SUM(IF(m.TransID = 'OO', m.Qty, 0)) AS QtyOO,
            SUM(IF(m.TransID <> 'OO' AND m.DocumentDate < Date1, m.Qty, 0)) AS QtyBeg,
            SUM(IF(m.DocumentDate >= Date1 AND m.TransID = 'OE', m.Qty, 0)) AS QtyOE,

@@ -114,7 +114,7 @@ END //
 -- Asset counts (FST).
 CREATE PROCEDURE FA_spRecord_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
-    SET @FA_sql = CONCAT('SELECT G.* FROM (SELECT r.MRowID, r.RecordID, r.RecordDate, r.Memo1, r.Memo2, r.DepartID, ',
+    SET @FA_sql = CONCAT('SELECT G.* FROM (SELECT r.MRowID, r.RecordID, r.RecordDate, DATE_FORMAT(r.RecordDate, ''%Y/%m'') AS PeriodID, r.Memo1, r.Memo2, r.DepartID, ',
         'IFNULL(o.ObjectName1, '''') AS DepartName, r.BranchID, r.iData, r.iApp, r.iClosed, r.CreatorID ',
         'FROM FA_tblRecord r LEFT JOIN CL_tblObjectList o ON o.ObjectID = r.DepartID) G ', IFNULL(`Where`, ''), ' ORDER BY G.RecordDate, G.RecordID');
     PREPARE FA_stmt FROM @FA_sql;

@@ -101,7 +101,7 @@ BEGIN
 END //
 
 -- The asset card: each asset's figures at the start of the periods, then each voucher line of the periods (a return or a liquidation
--- taken off).
+-- taken off), with the voucher's screen (TransID; FB for an opening balance) that a double-click opens.
 CREATE PROCEDURE FA_rptCardLedger(IN SessionID VARCHAR(20), IN PeriodID1 VARCHAR(10), IN PeriodID2 VARCHAR(10), IN AccountID VARCHAR(50),
     IN AssetID VARCHAR(50), IN iData TINYINT, IN IsReturn BOOLEAN, IN UserID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
@@ -111,7 +111,7 @@ BEGIN
     DROP TEMPORARY TABLE IF EXISTS FA_tmpOut;
     CREATE TEMPORARY TABLE FA_tmpOut AS
     SELECT IF(e.DocumentDate < vDate1, NULL, e.DocumentDate) AS DocumentDate, IF(e.DocumentDate < vDate1, '', e.DocumentID) AS DocumentID,
-           a.AssetID, MAX(a.AssetName1) AS AssetName,
+           IF(e.DocumentDate < vDate1, '', MAX(IF(e.SysID = 'FB', 'FB', e.TransID))) AS TransID, a.AssetID, MAX(a.AssetName1) AS AssetName,
            IF(e.DocumentDate < vDate1, N'Đầu kỳ', MAX(IF(d.Remark1 = '', e.Memo1, d.Remark1))) AS Remark1,
            SUM(IF(e.TransID IN ('FT', 'FS'), -1, 1) * d.FaAmt) AS FaAmt, SUM(IF(e.TransID IN ('FT', 'FS'), -1, 1) * d.FaLife) AS FaLife,
            SUM(IF(e.TransID IN ('FT', 'FS'), -1, 1) * d.DepAmt) AS DepAmt, SUM(IF(e.TransID IN ('FT', 'FS'), -1, 1) * d.DepLife) AS DepLife,
@@ -128,13 +128,13 @@ BEGIN
 END //
 
 -- The assets whose depreciation is paused in PeriodID; with a data kind (iData) or a branch picked (ADB), those that have a voucher
--- line there.
+-- line there. A double-click opens the asset cards (TransID FL), where the pause is kept, on the asset (DocumentID).
 CREATE PROCEDURE FA_rptPausing(IN SessionID VARCHAR(20), IN PeriodID VARCHAR(10), IN AccountID VARCHAR(50), IN AssetID VARCHAR(50),
     IN iData TINYINT, IN IsBranch BOOLEAN, IN IsReturn BOOLEAN, IN UserID VARCHAR(20), IN OutputName VARCHAR(100))
 BEGIN
     DROP TEMPORARY TABLE IF EXISTS FA_tmpOut;
     CREATE TEMPORARY TABLE FA_tmpOut AS
-    SELECT a.AssetID, a.AssetName1 AS AssetName, p.PeriodID1, p.PeriodID2, p.Remark1
+    SELECT a.AssetID, a.AssetName1 AS AssetName, p.PeriodID1, p.PeriodID2, p.Remark1, 'FL' AS TransID, a.AssetID AS DocumentID
       FROM FA_tblAssetPause p JOIN FA_tblAssetList a ON a.CardID = p.CardID
      WHERE p.PeriodID1 <= PeriodID AND p.PeriodID2 >= PeriodID
        AND FA_fnIn(SessionID, 'CLA', a.FaAcctID, AccountID)

@@ -132,7 +132,8 @@ END //
 
 -- The product, scrap and service lines of receipt MRowID (IsTemp: those staged under the session given as MRowID), with the item's
 -- units and the order's number; IsScrap (a Boolean) and iItem (a byte) as their tables hold them, since the screen's line split reads
--- them by type (a UNION would widen them).
+-- them by type (a UNION would widen them). RItemID is the item of the sales order line (else the line's own), which OF's double-click
+-- compares; the lines keep no label (IdentityID) and no scale flag (IsScale), since their save passes neither.
 CREATE PROCEDURE MM_spProductF_Load(IN MRowID VARCHAR(20), IN IsTemp BOOLEAN)
 BEGIN
     DROP TEMPORARY TABLE IF EXISTS MM_tmpLoadF;
@@ -145,10 +146,10 @@ BEGIN
            q.ViewF3ID, q.iRow, IFNULL(c.ItemName1, '') AS ItemName1, IFNULL(c.UMID1, '') AS UMID1, IFNULL(c.UMID2, '') AS UMID2, IFNULL(c.UMID3, '') AS UMID3,
            IFNULL(c.iDecUM1, 0) AS iDecUM1, IFNULL(c.iDecUM2, 0) AS iDecUM2, IFNULL(c.iDecUM3, 0) AS iDecUM3, IFNULL(c.Factor1, 1) AS Factor1,
            IFNULL(c.Factor3, 0) AS Factor3, IFNULL(c.IsColor, 0) AS IsColor, IFNULL(c.IsSize, 0) AS IsSize, c.iItem, IFNULL(o.OrderID, '') AS MOID,
-           IFNULL(l.LotNo, '') AS LotNo, 0 AS iLocked, '' AS CellHint
+           IFNULL(l.LotNo, '') AS LotNo, 0 AS iLocked, '' AS CellHint, IFNULL(d.ItemID, q.FItemID) AS RItemID, '' AS IdentityID, 0 AS IsScale
       FROM MM_tmpLoadF q
       LEFT JOIN CL_tblItemList c ON c.ItemID = q.FItemID LEFT JOIN MM_tblOrder o ON o.MRowID = q.MOMRowID
-      LEFT JOIN CL_tblItemLot l ON l.LotID = q.LotID
+      LEFT JOIN CL_tblItemLot l ON l.LotID = q.LotID LEFT JOIN SM_tblOrderItem d ON d.RowID = q.SODRowID
      ORDER BY q.iRow;
 END //
 

@@ -40,3 +40,13 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('OOM', 'UMID2', 'UMID2', N'ĐVT 2', 50, 4, 0, '', 10, 0, 0, 1), ('OOM', 'QtyUM2', 'QtyUM2', N'Số lượng 2', 90, 2, 2, 'N2', 11, 1, 1, 1),
 ('OOM', 'LossPer', 'LossPer', N'% hao hụt', 60, 2, 2, 'N2', 12, 0, 1, 1), ('OOM', 'DevDate', 'DevDate', N'Ngày cần', 90, 3, 3, '', 13, 0, 1, 1),
 ('OOM', 'Remark1', 'Remark1', N'Ghi chú', 200, 4, 7, '', 14, 0, 1, 1);
+-- The order list's row menu (dgvList_MenuClick on MenuID OO): the order's prints, named as the menu list names them.
+INSERT INTO AP_tblGridMenu (GridID, MenuID, LangID, MenuText, iRow, IsGroup) VALUES
+('OO', 'MM81', 'VN', N'Lệnh SX/GC: Tình trạng thực hiện', 1, 0), ('OO', 'MM82', 'VN', N'Lệnh SX/GC: Tình trạng nguyên liệu', 2, 0),
+('OO', 'MM83', 'VN', N'Lệnh SX/GC: Tồn (dư) nguyên liệu', 3, 0), ('OO', 'MM85', 'VN', N'Lệnh SX/GC: Phiếu xuất cấp nguyên liệu', 4, 0),
+('OO', 'MM86', 'VN', N'Lệnh SX/GC: Phiếu sử dụng nguyên liệu', 5, 0), ('OO', 'MM87', 'VN', N'Lệnh SX/GC: Phiếu nhập kho SX/GC', 6, 0),
+('OO', 'MM88', 'VN', N'Lệnh SX/GC: Báo cáo kết thúc', 7, 0), ('OO', 'MM89', 'VN', N'Lệnh SX/GC: Cân đối sản xuất', 8, 0),
+('OO', 'MM81', 'EG', 'Order: progress', 1, 0), ('OO', 'MM82', 'EG', 'Order: materials status', 2, 0),
+('OO', 'MM83', 'EG', 'Order: materials balance', 3, 0), ('OO', 'MM85', 'EG', 'Order: materials issued', 4, 0),
+('OO', 'MM86', 'EG', 'Order: materials used', 5, 0), ('OO', 'MM87', 'EG', 'Order: products received', 6, 0),
+('OO', 'MM88', 'EG', 'Order: closing report', 7, 0), ('OO', 'MM89', 'EG', 'Order: production balance', 8, 0);

@@ -25,3 +25,6 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('ORI', 'DateTime2', 'DateTime2', N'Ngày giao', 90, 3, 3, '', 18, 0, 1, 1), ('ORI', 'MachineID', 'MachineID', N'Máy', 70, 4, 0, '', 19, 0, 1, 0),
 ('ORI', 'WorkHour', 'WorkHour', N'Giờ công', 70, 2, 2, 'N2', 20, 0, 1, 0), ('ORI', 'Remark1', 'Remark1', N'Ghi chú', 200, 4, 7, '', 21, 0, 1, 1),
 ('ORI', 'Remark2', 'Remark2', N'Ghi chú 2', 200, 4, 7, '', 22, 0, 1, 0);
+-- The requirement list's row menu (dgvList_MenuClick on MenuID OR): the requirement's print, named as the menu list names it.
+INSERT INTO AP_tblGridMenu (GridID, MenuID, LangID, MenuText, iRow, IsGroup) VALUES
+('OR', 'MM71', 'VN', N'Yêu cầu SX/GC: Tình trạng lập LSX/GC', 1, 0), ('OR', 'MM71', 'EG', 'Requirement: orders made', 1, 0);

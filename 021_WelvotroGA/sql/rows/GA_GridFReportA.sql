@@ -30,3 +30,13 @@ SELECT g.GridID, c.ColName, c.ColName, c.GridCaption, c.ColWidth, c.ColType, 0, 
        UNION ALL SELECT 'Diff', N'Chênh lệch', 130, 2, 5, 0
        UNION ALL SELECT 'Rate', N'Tỷ lệ (%)', 80, 2, 6, 0) c
  WHERE g.GridID IN ('GA95', 'GA96', 'GA97', 'GA98', 'GA99');
+-- Their pivots (AP_PivotLayout by menu code), laid out as GA29's: the statement's lines down, the periods across, the amount.
+INSERT INTO AP_tblPivotGrid (PivotID, FieldID, FieldName, FieldType, FieldFormat, FieldWidth, PivotArea, PivotIndex, IsVisible)
+SELECT g.GridID, c.FieldID, c.FieldName, c.FieldType, IF(c.FieldType <> 2, '', IF(g.GridID IN ('GA95', 'GA96'), 'N2', 'B')), c.FieldWidth,
+       c.PivotArea, c.PivotIndex, 1
+  FROM AP_tblGridList g CROSS JOIN (
+       SELECT 'CodeID' AS FieldID, N'Mã số' AS FieldName, 4 AS FieldType, 60 AS FieldWidth, 0 AS PivotArea, 1 AS PivotIndex
+       UNION ALL SELECT 'Content1', N'Chỉ tiêu', 4, 300, 0, 2
+       UNION ALL SELECT 'PeriodID', N'Kỳ', 4, 70, 1, 3
+       UNION ALL SELECT 'Amount', N'Số tiền', 2, 130, 3, 4) c
+ WHERE g.GridID IN ('GA95', 'GA96', 'GA97', 'GA98', 'GA99');

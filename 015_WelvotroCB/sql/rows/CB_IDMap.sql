@@ -1,0 +1,3 @@
+-- The request pickers of CB81/CB82 (FilterID DP, DR; their Except keeps the one kind): the requests by number.
+INSERT INTO CL_tblIDMap (CLID, TblName, KeyName, NameCol) VALUES
+('DP', 'CB_tblRequire', 'DocumentID', 'Memo1'), ('DR', 'CB_tblRequire', 'DocumentID', 'Memo1');
