@@ -26,10 +26,10 @@ Public Class FATests
         Query("CALL FA_spAdjust_Save('', '', '" & day.ToString("yyyy-MM-dd") & "', N'Thử', '', '', 'CN01', '" & transID & "', 1, 3, '', 'ADMIN', 2, '" & sid & "')")
     End Sub
 
-    Private Shared Sub NewCard(card As String, assetID As String)
+    Private Shared Sub NewCard(card As String, assetID As String, Optional faAcctID As String = "2113")
         Query("CALL FA_spAssetList_Del('" & card & "')")
         Query("DELETE FROM FA_tblEntryDetail WHERE CardID = '" & card & "'")
-        Query("CALL FA_spAssetList_Save('" & card & "', '" & assetID & "', N'Tài sản thử', '', '2026-01-01', 36, '2113', '2141', '', 'ADMIN', 2)")
+        Query("CALL FA_spAssetList_Save('" & card & "', '" & assetID & "', N'Tài sản thử', '', '2026-01-01', 36, '" & faAcctID & "', '2141', '', 'ADMIN', 2)")
     End Sub
 
     ' The journal lines that a voucher's save wrote (GA_tblEntryDetail): account, debit and credit, in order.
@@ -208,22 +208,45 @@ Public Class FATests
     Public Sub DepreciationReport_AssetPickerListsTheCards_AndHandsThePickBack()
         NewCard("TFA11", "TFA-11")
         Dim screen = Session.Open("FA51")
-        Dim box = Session.Find(Of Control)(Session.Find(Of Control)(screen, "AP_AssetListed1"), "txtID")
-        Using picker As New Timer With {.Interval = 100}
-            AddHandler picker.Tick, Sub()
-                                        For Each f In Application.OpenForms.OfType(Of Welvotro.AP.AP_frmPrintListed)().Where(Function(x) x.Modal).ToArray()
-                                            Session.Find(Of JS_FindBar)(f, "JS_FindBar1").Find()
-                                            Dim list = Session.Find(Of GridView)(f, "dgvList")
-                                            For i = 0 To list.RowCount - 1
-                                                If "TFA-11".Equals(list.GetRowCellValue(i, "PrintID")) Then list.FocusedRowHandle = i : Session.Press(f, "btnSave")
-                                            Next
-                                            If f.Visible AndAlso f.DialogResult = DialogResult.None Then f.DialogResult = DialogResult.Cancel
-                                        Next
-                                    End Sub
-            picker.Start()
+        Assert.Equal("TFA-11", Picked(screen, "AP_AssetListed1", "TFA-11"))
+        screen.Close()
+    End Sub
+
+    ' A report's picker opened by F3 on its box, as the user does: its dialog's list found, the code's row chosen and saved; the box's text.
+    Private Shared Function Picked(screen As Form, picker As String, code As String) As String
+        Dim box = Session.Find(Of Control)(Session.Find(Of Control)(screen, picker), "txtID")
+        Using timer As New Timer With {.Interval = 100}
+            AddHandler timer.Tick, Sub()
+                                       For Each f In Application.OpenForms.OfType(Of Welvotro.AP.AP_frmPrintListed)().Where(Function(x) x.Modal).ToArray()
+                                           Session.Find(Of JS_FindBar)(f, "JS_FindBar1").Find()
+                                           Dim list = Session.Find(Of GridView)(f, "dgvList")
+                                           For i = 0 To list.RowCount - 1
+                                               If code.Equals(list.GetRowCellValue(i, "PrintID")) Then list.FocusedRowHandle = i : Session.Press(f, "btnSave")
+                                           Next
+                                           If f.Visible AndAlso f.DialogResult = DialogResult.None Then f.DialogResult = DialogResult.Cancel
+                                       Next
+                                   End Sub
+            timer.Start()
             GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(box, {New KeyEventArgs(Keys.F3)})
         End Using
-        Assert.Equal("TFA-11", box.Text)
+        Return box.Text
+    End Function
+
+    ' FA51 with one of two accounts picked in its account picker's dialog (CL_tblIDMap CLA4): the assets of that account alone.
+    <Fact>
+    Public Sub DepreciationReport_WithOneOfTwoAccountsPicked_ListsThatAccountsAssets()
+        Query("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('2111J', N'Nhà cửa thử', 2), ('2112J', N'Máy móc thử', 2)")
+        For Each n In {"1", "2"}
+            NewCard("TFAJ" & n, "TFA-J" & n, "211" & n & "J")
+            Voucher("FB", PeriodStart().AddDays(-1), "TFAJ" & n, 3600000, 600000, 36, 6)
+        Next
+        Dim screen = Session.Open("FA51")
+        Session.Enter(screen, "cmbPeriodID1", JS_PeriodID)
+        Session.Enter(screen, "cmbPeriodID2", JS_PeriodID)
+        Assert.Equal("2112J", Picked(screen, "AP_AcctListed1", "2112J"))
+        Session.Press(screen, "btnGrid")
+        Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
+        Assert.Equal({"TFA-J2"}, Enumerable.Range(0, grid.RowCount).Select(Function(i) CStr(grid.GetRowCellValue(i, "AssetID"))).Where(Function(a) a.StartsWith("TFA-J")).ToArray())
         screen.Close()
     End Sub
 

@@ -53,6 +53,20 @@ Public Class GATests
         Assert.Equal({1050D, 0D, 0D, 1050D, 2100D, 0D}, {"BaseCrdA", "BaseDebA", "BaseDebB", "BaseCrdB", "BaseCrdC", "BaseDebC"}.Select(Function(c) CDec(grid.GetRowCellValue(0, c))).ToArray())
     End Sub
 
+    ' GJ's find bar (AP_tblFindBar GJ): a number typed into its field finds that entry alone.
+    <Fact>
+    Public Sub JournalList_FindsAnEntryByItsNumber()
+        Entry("TGA-F1", 0)
+        Entry("TGA-F2", 0)
+        Dim screen = Session.Open("GJ")
+        Dim bar = Session.Find(Of JS_FindBar)(screen, "JS_FindBar1")
+        Dim fields = Session.Find(Of GridView)(bar, "dgvList")
+        fields.SetRowCellValue(Enumerable.Range(0, fields.RowCount).Single(Function(i) CStr(fields.GetRowCellValue(i, "DataField")) = "DocumentID"), "DataValue", "TGA-F2")
+        Session.Press(bar, "btnFind")
+        Assert.Equal({"TGA-F2"}, Cells(Session.Find(Of GridView)(screen, "dgvList"), "DocumentID"))
+        screen.Close()
+    End Sub
+
     ' Two of the three accounts picked in the trial balance's account list: their rows alone.
     <Fact>
     Public Sub Trial_WithTwoOfThreeAccountsPicked_ListsThoseTwo()
