@@ -400,11 +400,12 @@ Public Class MMTests
     End Sub
 
     ' The order reports run as grids on OrderReceived's order: 18 products still to receive (MM81), 26 used over the norm for the 12
-    ' (MM88), and the receipt's 12 listed (MM41).
+    ' (MM88), the receipt's 12 listed (MM41), and the order's product beside the material it holds (MM83).
     <Theory>
     <InlineData("MM81", "FItemID", "T38P", "QtyUM1OR", "18")>
     <InlineData("MM41", "FItemID", "T38P", "QtyUM1", "12")>
     <InlineData("MM88", "ItemID", "T38M", "QtyUM1D", "26")>
+    <InlineData("MM83", "ItemID", "T38M", "FItemID", "T38P")>
     Public Sub OrderReport_ShowsWhatTheOrderReceivedAndHolds(code As String, key As String, value As String, field As String, expected As String)
         OrderReceived()
         Dim screen = Session.Open(code)
@@ -413,7 +414,23 @@ Public Class MMTests
         Session.Press(screen, "btnGrid")
         Dim rows = Session.Find(Of GridView)(screen, "dgbGrid")
         Dim row = Enumerable.Range(0, rows.RowCount).Single(Function(i) CStr(rows.GetRowCellValue(i, "MOID")) = "T38O-11" AndAlso CStr(rows.GetRowCellValue(i, key)) = value)
-        Assert.Equal(expected, CDec(rows.GetRowCellValue(row, field)).ToString("0.##"))
+        Dim cell = rows.GetRowCellValue(row, field)
+        Assert.Equal(expected, If(TypeOf cell Is String, CStr(cell), CDec(cell).ToString("0.##")))
+    End Sub
+
+    ' MO's list: a row's menu offers MM83, which opens that order's balance: of its material 50 issued less 24 used.
+    <Fact>
+    Public Sub Order_RowMenuOpensTheOrdersMaterialBalance()
+        OrderReceived()
+        Dim screen = Session.Open("MO")
+        Dim list = Session.Find(Of JS_GridView)(screen, "dgvList")
+        Dim hit As New DevExpress.XtraGrid.Views.Grid.ViewInfo.GridHitInfo With {.RowHandle = Enumerable.Range(0, list.RowCount).Single(Function(i) CStr(list.GetRowCellValue(i, "OrderID")) = "T38O-11")}
+        Dim e As New PopupMenuShowingEventArgs(GridMenuType.Row, New DevExpress.XtraGrid.Menu.GridViewMenu(list), hit, Point.Empty)
+        list.MenuShowing(e)
+        e.Menu.Items.Cast(Of DevExpress.Utils.Menu.DXMenuItem).Single(Function(m) "MM83".Equals(m.Tag)).OnClick()
+        Application.DoEvents()
+        Dim rows = Session.Find(Of GridView)(screen.MdiParent.MdiChildren.OfType(Of MM.MM_rptMOBalM).Single(), "dgbGrid")
+        Assert.Equal({"T38O-11 " & Material & " 26"}, Enumerable.Range(0, rows.RowCount).Select(Function(i) rows.GetRowCellValue(i, "MOID") & " " & rows.GetRowCellValue(i, "ItemID") & " " & CDec(rows.GetRowCellValue(i, "QtyUM1D")).ToString("0")))
     End Sub
 
     ' MM43 with two materials picked in its list: the issue's lines of both.

@@ -157,6 +157,20 @@ Public Class MZTests
         Assert.Equal({"0"}, Rows("SELECT CONCAT(ROUND(SUM(CostAmt)), '') FROM IM_tblEntryItem WHERE MRowID = 'T9ZE'"))
     End Sub
 
+    ' MZ92 for data set 2 after data set 1: each set keeps its own costs of the period.
+    <Fact>
+    Public Sub RealCost_ARunForDataSet2LeavesDataSet1sCosts()
+        Clear()
+        Exec("REPLACE INTO GA_tblEntry (MRowID, DocumentDate, TransID) VALUES ('T9ZD', '2026-12-10', 'II')")
+        Exec("REPLACE INTO IM_tblEntryItem (RowID, MRowID, ItemID, JobID, QtyUM1, IsInput) VALUES ('T9ZD1', 'T9ZD', '" & Product & "', 'J9Z', 10, 1)")
+        Using screen As New MZ_frmRealCost
+            For Each d As Byte In {1, 2}
+                Assert.True(screen.RunCalc(New JS_ParaFR With {.Date1 = #12/1/2026#, .Date2 = #12/31/2026#, .iData = d, .BranchID = ""}))
+            Next
+        End Using
+        Assert.Equal({"1", "2"}, Rows("SELECT iData FROM MZ_tblRealCost WHERE ItemID = '" & Product & "' ORDER BY iData"))
+    End Sub
+
     ' MZ92 from its menu: J9Z's 1200 of materials in 2026/05 go to 10 T9ZP and 30 T9ZQ by the basis picked for 621: by quantity in
     ' unit 1 300 and 900; by the norm price of 621 (10 and 5 a unit, MZ12) 100 : 150, so 480 and 720.
     <Fact>

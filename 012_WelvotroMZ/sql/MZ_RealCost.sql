@@ -39,7 +39,7 @@ BEGIN
     DECLARE vRatio BOOLEAN DEFAULT IFNULL(iMethod, 1) <> 2;
     DECLARE vUMZ VARCHAR(20);
     SET vUMZ = IFNULL((SELECT s.UMID FROM MZ_tblSetup s LIMIT 1), 'KG');
-    CALL MZ_spRealCost_Reset(Date1, Date2);
+    CALL MZ_spRealCost_Clear(Date1, Date2, vData);
     -- The cost of each pool by element.
     DROP TEMPORARY TABLE IF EXISTS MZ_ttJobCost;
     CREATE TEMPORARY TABLE MZ_ttJobCost AS
@@ -116,14 +116,21 @@ BEGIN
        AND e.iData IN (1, vData) AND (vBranch = '' OR e.BranchID = vBranch);
 END //
 
--- Clears the real costs computed for Date1..Date2 (AP_frmEndingFlow's and MZ_frmRealCost's reset), and the receipt costs they set.
-CREATE PROCEDURE MZ_spRealCost_Reset(IN Date1 DATE, IN Date2 DATE)
+-- Clears the real costs computed for Date1..Date2 of data set iData (0: of every set), and the receipt costs they set.
+CREATE PROCEDURE MZ_spRealCost_Clear(IN Date1 DATE, IN Date2 DATE, IN iData TINYINT)
 BEGIN
     UPDATE IM_tblEntryItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID
       JOIN MZ_tblRealCost r ON r.Date2 = Date2 AND r.Date1 = Date1 AND r.JobID = i.JobID AND r.ItemID = i.ItemID
+                           AND (IFNULL(iData, 0) = 0 OR r.iData = iData)
        SET i.CostAmt = 0
      WHERE i.IsInput = 1 AND e.DocumentDate BETWEEN Date1 AND Date2;
-    DELETE r FROM MZ_tblRealCost r WHERE r.Date1 >= Date1 AND r.Date2 <= Date2;
+    DELETE r FROM MZ_tblRealCost r WHERE r.Date1 >= Date1 AND r.Date2 <= Date2 AND (IFNULL(iData, 0) = 0 OR r.iData = iData);
+END //
+
+-- AP_frmEndingFlow's and MZ_frmRealCost's reset, which send only the dates: every data set's costs of Date1..Date2.
+CREATE PROCEDURE MZ_spRealCost_Reset(IN Date1 DATE, IN Date2 DATE)
+BEGIN
+    CALL MZ_spRealCost_Clear(Date1, Date2, 0);
 END //
 
 DELIMITER ;

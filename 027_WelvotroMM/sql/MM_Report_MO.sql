@@ -95,37 +95,43 @@ BEGIN
 END //
 
 -- The material lines of the orders MM_tmpRptF holds, with what was issued (ME), taken back (MI: lines in, and what a clearing, the
--- IE vouchers of SysID MOC, took off the order), moved in less out (MM) and used by the receipts (MF) by Date2, in MM_tmpRptM.
+-- IE vouchers of SysID MOC, took off the order), moved in less out (MM) and used by the receipts (MF) by Date2, in MM_tmpRptM; each with
+-- the order's product line that its material line serves (its ViewF3ID; else the order's first product) and that line's requested item.
 CREATE PROCEDURE MM_spRpt_Materials(IN Date2 DATE, IN MItemID VARCHAR(50))
 BEGIN
     DROP TEMPORARY TABLE IF EXISTS MM_tmpRptM;
     CREATE TEMPORARY TABLE MM_tmpRptM AS
     SELECT o.*, q.ItemID, IFNULL(c.ItemName1, '') AS ItemName1, q.ColorID, q.SizeID, IFNULL(c.UMID1, '') AS UM1Name,
            IFNULL(c.UMID2, '') AS UM2Name, IFNULL(c.UMID3, '') AS UM3Name, IFNULL(c.Factor1, 1) AS Factor1, IFNULL(c.Factor3, 0) AS Factor3,
-           q.QtyMO, q.QtyLoss, q.QtyME, q.QtyMI, q.QtyMM, q.QtyMF, q.AmtME
+           q.QtyMO, q.QtyLoss, q.QtyME, q.QtyMI, q.QtyMM, q.QtyMF, q.AmtME, IFNULL(l.RItemID, '') AS RItemID, IFNULL(l.RColorID, '') AS RColorID,
+           IFNULL(l.RSizeID, '') AS RSizeID, IFNULL(l.FItemID, '') AS FItemID, IFNULL(l.FItemName1, '') AS FItemName1,
+           IFNULL(l.FColorID, '') AS FColorID, IFNULL(l.FSizeID, '') AS FSizeID
       FROM (SELECT DISTINCT f.MOMRowID, f.MOID, f.MODate, f.OrderDate, f.TransID, f.ObjectID, f.ObjectName1, f.StageID, f.StageName1, f.Memo1,
                    f.SOID, f.SODate, f.MPID FROM MM_tmpRptF f) o
       JOIN (SELECT x.MOMRowID, x.ItemID, x.ColorID, x.SizeID, SUM(x.QtyMO) AS QtyMO, SUM(x.QtyLoss) AS QtyLoss, SUM(x.QtyME) AS QtyME,
-                   SUM(x.QtyMI) AS QtyMI, SUM(x.QtyMM) AS QtyMM, SUM(x.QtyMF) AS QtyMF, SUM(x.AmtME) AS AmtME
+                   SUM(x.QtyMI) AS QtyMI, SUM(x.QtyMM) AS QtyMM, SUM(x.QtyMF) AS QtyMF, SUM(x.AmtME) AS AmtME, MAX(x.ViewF3ID) AS ViewF3ID
               FROM (SELECT m.MRowID AS MOMRowID, m.MItemID AS ItemID, m.MColorID AS ColorID, m.MSizeID AS SizeID, m.QtyUM1 AS QtyMO,
-                           CAST(m.QtyUM1 * m.LossPer / (100 + m.LossPer) AS DECIMAL(18,4)) AS QtyLoss, 0 AS QtyME, 0 AS QtyMI, 0 AS QtyMM, 0 AS QtyMF, 0 AS AmtME
+                           CAST(m.QtyUM1 * m.LossPer / (100 + m.LossPer) AS DECIMAL(18,4)) AS QtyLoss, 0 AS QtyME, 0 AS QtyMI, 0 AS QtyMM, 0 AS QtyMF, 0 AS AmtME,
+                           m.ViewF3ID
                       FROM MM_tblOrderM m WHERE m.MRowID IN (SELECT f.MOMRowID FROM MM_tmpRptF f)
                     UNION ALL
                     SELECT i.MOMRowID, i.ItemID, i.ColorID, i.SizeID, 0, 0, IF(i.IsInput OR e.SysID = 'MOC', 0, i.QtyUM1),
-                           IF(i.IsInput OR e.SysID = 'MOC', i.QtyUM1, 0), 0, 0, IF(i.IsInput OR e.SysID = 'MOC', -i.CostAmt, i.CostAmt)
+                           IF(i.IsInput OR e.SysID = 'MOC', i.QtyUM1, 0), 0, 0, IF(i.IsInput OR e.SysID = 'MOC', -i.CostAmt, i.CostAmt), ''
                       FROM IM_tblEntryItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID
                      WHERE i.MOMRowID IN (SELECT f.MOMRowID FROM MM_tmpRptF f) AND e.DocumentDate <= Date2
                        AND NOT (i.IsInput AND EXISTS (SELECT 1 FROM MM_tblOrderF p WHERE p.MRowID = i.MOMRowID AND p.FItemID = i.ItemID))
                     UNION ALL
-                    SELECT IF(k.n = 2, v.MOMRowID2, v.MOMRowID1), v.MItemID, v.MColorID, v.MSizeID, 0, 0, 0, 0, IF(k.n = 2, v.QtyUM1, -v.QtyUM1), 0, 0
+                    SELECT IF(k.n = 2, v.MOMRowID2, v.MOMRowID1), v.MItemID, v.MColorID, v.MSizeID, 0, 0, 0, 0, IF(k.n = 2, v.QtyUM1, -v.QtyUM1), 0, 0, ''
                       FROM MM_tblMoveM v JOIN MM_tblMove d ON d.MRowID = v.MRowID JOIN (SELECT 1 AS n UNION ALL SELECT 2) k
                      WHERE IF(k.n = 2, v.MOMRowID2, v.MOMRowID1) IN (SELECT f.MOMRowID FROM MM_tmpRptF f) AND d.DocumentDate <= Date2
                     UNION ALL
-                    SELECT u.MOMRowID, u.MItemID, u.MColorID, u.MSizeID, 0, 0, 0, 0, 0, u.QtyUM1, 0
+                    SELECT u.MOMRowID, u.MItemID, u.MColorID, u.MSizeID, 0, 0, 0, 0, 0, u.QtyUM1, 0, ''
                       FROM MM_tblProductM u JOIN GA_tblEntry e ON e.MRowID = u.MRowID
                      WHERE u.MOMRowID IN (SELECT f.MOMRowID FROM MM_tmpRptF f) AND e.DocumentDate <= Date2) x
              GROUP BY x.MOMRowID, x.ItemID, x.ColorID, x.SizeID) q ON q.MOMRowID = o.MOMRowID
       LEFT JOIN CL_tblItemList c ON c.ItemID = q.ItemID
+      LEFT JOIN MM_tmpRptF l ON l.MOFRowID = (SELECT p.MOFRowID FROM MM_tmpRptF p WHERE p.MOMRowID = q.MOMRowID
+                                               ORDER BY p.ViewF3ID = q.ViewF3ID DESC, p.IsScrap, p.MOFRowID LIMIT 1)
      WHERE MM_fnRptIn(q.ItemID, MItemID, 'CLIM');
 END //
 
@@ -139,8 +145,8 @@ BEGIN
     CALL MM_spRpt_Materials(Date2, MItemID);
     DROP TEMPORARY TABLE IF EXISTS MM_tmpRptOut;
     CREATE TEMPORARY TABLE MM_tmpRptOut AS
-    SELECT m.TransID, m.MOID, m.MODate, m.SOID, m.SODate, m.MPID, m.ObjectID, m.ObjectName1, m.StageID, m.StageName1, '' AS RItemID,
-           '' AS RColorID, '' AS RSizeID, '' AS FItemID, '' AS FItemName, '' AS FColorID, '' AS FSizeID, m.ItemID, m.ItemName1, m.ColorID,
+    SELECT m.TransID, m.MOID, m.MODate, m.SOID, m.SODate, m.MPID, m.ObjectID, m.ObjectName1, m.StageID, m.StageName1, m.RItemID,
+           m.RColorID, m.RSizeID, m.FItemID, m.FItemName1 AS FItemName, m.FColorID, m.FSizeID, m.ItemID, m.ItemName1, m.ColorID,
            m.SizeID, m.UM1Name, m.QtyMO AS QtyUM1MO, m.QtyLoss AS QtyUM1ML, m.QtyME - m.QtyMI AS QtyUM1MET, m.QtyMO - m.QtyME + m.QtyMI AS QtyUM1OR,
            m.QtyME + m.QtyMM AS QtyUM1MA, m.QtyME AS QtyUM1ME, m.QtyMM AS QtyUM1MM, m.QtyMI AS QtyUM1MI, m.QtyMF AS QtyUM1MF,
            m.QtyME - m.QtyMI + m.QtyMM - m.QtyMF AS QtyUM1MD, m.UM2Name, m.QtyMO * m.Factor1 AS QtyUM2MO, m.QtyLoss * m.Factor1 AS QtyUM2ML,
@@ -163,8 +169,8 @@ BEGIN
     CALL MM_spRpt_Materials(Date2, MItemID);
     DROP TEMPORARY TABLE IF EXISTS MM_tmpRptOut;
     CREATE TEMPORARY TABLE MM_tmpRptOut AS
-    SELECT m.TransID, m.MOID, m.MODate, m.SOID, m.MPID, m.ObjectID, m.ObjectName1, m.StageID, '' AS RItemID, '' AS RColorID, '' AS RSizeID,
-           '' AS FItemID, '' AS FItemName1, '' AS FColorID, '' AS FSizeID, m.ItemID, m.ItemName1, m.ColorID, m.SizeID, m.UM1Name,
+    SELECT m.TransID, m.MOID, m.MODate, m.SOID, m.MPID, m.ObjectID, m.ObjectName1, m.StageID, m.RItemID, m.RColorID, m.RSizeID,
+           m.FItemID, m.FItemName1, m.FColorID, m.FSizeID, m.ItemID, m.ItemName1, m.ColorID, m.SizeID, m.UM1Name,
            m.QtyME - m.QtyMI + m.QtyMM - m.QtyMF AS QtyUM1D, m.UM2Name, (m.QtyME - m.QtyMI + m.QtyMM - m.QtyMF) * m.Factor1 AS QtyUM2D,
            IF(m.QtyME - m.QtyMI = 0, 0, m.AmtME * (m.QtyME - m.QtyMI + m.QtyMM - m.QtyMF) / (m.QtyME - m.QtyMI)) AS CostAmtD
       FROM MM_tmpRptM m
@@ -272,8 +278,8 @@ BEGIN
     DROP TEMPORARY TABLE IF EXISTS MM_tmpRptOut;
     CREATE TEMPORARY TABLE MM_tmpRptOut AS
     SELECT q.*, q.QtyUM1R - q.QtyUM1N AS QtyUM1D, q.QtyUM2R - q.QtyUM2N AS QtyUM2D, q.QtyUM3R - q.QtyUM3N AS QtyUM3D
-      FROM (SELECT m.TransID, m.MOID, m.OrderDate, m.Memo1, m.ObjectID, m.ObjectName1, m.StageID, m.SOID, m.MPID, '' AS RItemID, '' AS RColorID,
-                   '' AS RSizeID, m.ItemID, m.ItemName1, m.ColorID, m.SizeID, m.UM1Name, CAST(m.QtyMO * r.Share AS DECIMAL(18,4)) AS QtyUM1N,
+      FROM (SELECT m.TransID, m.MOID, m.OrderDate, m.Memo1, m.ObjectID, m.ObjectName1, m.StageID, m.SOID, m.MPID, m.RItemID, m.RColorID,
+                   m.RSizeID, m.ItemID, m.ItemName1, m.ColorID, m.SizeID, m.UM1Name, CAST(m.QtyMO * r.Share AS DECIMAL(18,4)) AS QtyUM1N,
                    m.QtyME - m.QtyMI + m.QtyMM AS QtyUM1R, m.UM2Name, m.QtyMO * r.Share * m.Factor1 AS QtyUM2N,
                    (m.QtyME - m.QtyMI + m.QtyMM) * m.Factor1 AS QtyUM2R, m.UM3Name, m.QtyMO * r.Share * m.Factor3 AS QtyUM3N,
                    (m.QtyME - m.QtyMI + m.QtyMM) * m.Factor3 AS QtyUM3R

@@ -91,9 +91,27 @@ INSERT INTO AP_tblFindBar (FindID, DataFind, DataField, DataType, DataCaption1, 
 ('MO', 'PeriodID', 'PeriodID', 4, N'Kỳ', 'Period', 'Like', 1), ('MO', 'OrderID', 'OrderID', 4, N'Số lệnh', 'Number', 'Like', 2),
 ('MO', 'OrderDate', 'OrderDate', 3, N'Ngày', 'Date', '=', 3), ('MO', 'iClosed', 'iClosed', 1, N'Đóng', 'Closed', '=', 4),
 ('CZMO', 'OrderID', 'OrderID', 4, N'Số lệnh', 'Number', 'Like', 1), ('CZMO', 'OrderDate', 'OrderDate', 3, N'Ngày', 'Date', '=', 2);
+-- The row menus: a norm's check and opening (MN); the prints of a plan (MP), request (MR) and order (MO) that their lists' handlers
+-- open for the row, and an order's material balance from the material lines of OF, OE, OI, OM and MF (MFM).
 INSERT INTO AP_tblGridMenu (GridID, MenuID, LangID, MenuText, iRow, IsGroup) VALUES
 ('MN', 'MNS', 'VN', N'Kiểm tra định mức', 1, 0), ('MN', 'MNO', 'VN', N'Mở định mức', 2, 0),
-('MN', 'MNS', 'EG', 'Check norms', 1, 0), ('MN', 'MNO', 'EG', 'Open norm', 2, 0);
+('MN', 'MNS', 'EG', 'Check norms', 1, 0), ('MN', 'MNO', 'EG', 'Open norm', 2, 0),
+('MP', 'MM61', 'VN', N'Tình trạng Kế hoạch triển khai', 1, 0), ('MP', 'MM62', 'VN', N'Tiến độ thực hiện KHTK', 2, 0),
+('MP', 'MM63', 'VN', N'KHTK: Phân bổ SX/GC (theo Yêu cầu)', 3, 0), ('MP', 'MM64', 'VN', N'KHTK: Phân bổ SX/GC (theo Lệnh/Đơn)', 4, 0),
+('MP', 'MM68', 'VN', N'Tổng kết kế hoạch triển khai', 5, 0), ('MP', 'MM69', 'VN', N'Lịch trình triển khai', 6, 0),
+('MP', 'MM61', 'EG', 'Plan status', 1, 0), ('MP', 'MM62', 'EG', 'Plan progress', 2, 0),
+('MP', 'MM63', 'EG', 'Plan: allocation (by request)', 3, 0), ('MP', 'MM64', 'EG', 'Plan: allocation (by order)', 4, 0),
+('MP', 'MM68', 'EG', 'Plan summary', 5, 0), ('MP', 'MM69', 'EG', 'Plan schedule', 6, 0),
+('MR', 'MM71', 'VN', N'Yêu cầu SX/GC: Tình trạng lập LSX/GC', 1, 0), ('MR', 'MM71', 'EG', 'Request: order status', 1, 0),
+('MO', 'MM81', 'VN', N'Lệnh SX/GC: Tình trạng thực hiện', 1, 0), ('MO', 'MM82', 'VN', N'Lệnh SX/GC: Tình trạng nguyên liệu', 2, 0),
+('MO', 'MM83', 'VN', N'Lệnh SX/GC: Tồn (dư) nguyên liệu', 3, 0), ('MO', 'MM85', 'VN', N'Lệnh SX/GC: Phiếu xuất cấp nguyên liệu', 4, 0),
+('MO', 'MM86', 'VN', N'Lệnh SX/GC: Phiếu sử dụng nguyên liệu', 5, 0), ('MO', 'MM87', 'VN', N'Lệnh SX/GC: Phiếu nhập kho SX/GC', 6, 0),
+('MO', 'MM88', 'VN', N'Lệnh SX/GC: Báo cáo kết thúc', 7, 0), ('MO', 'MM89', 'VN', N'Lệnh SX/GC: Cân đối sản xuất', 8, 0),
+('MO', 'MM81', 'EG', 'Order: progress', 1, 0), ('MO', 'MM82', 'EG', 'Order: materials', 2, 0),
+('MO', 'MM83', 'EG', 'Order: materials held', 3, 0), ('MO', 'MM85', 'EG', 'Order: materials issued', 4, 0),
+('MO', 'MM86', 'EG', 'Order: materials used', 5, 0), ('MO', 'MM87', 'EG', 'Order: products received', 6, 0),
+('MO', 'MM88', 'EG', 'Order: closing report', 7, 0), ('MO', 'MM89', 'EG', 'Order: balance', 8, 0),
+('MFM', 'MM83', 'VN', N'Lệnh SX/GC: Tồn (dư) nguyên liệu', 1, 0), ('MFM', 'MM83', 'EG', 'Order: materials held', 1, 0);
 -- The detailed plan's dialog (MPI): a level's requirement (R) and its item lines (P).
 INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly, IsCount, IsFilterRow, IsGroupPanel, IsShowFooter) VALUES
 ('MPIR', N'Hoạch định chi tiết: nhu cầu', 0, 0, 0, 0, 1), ('MPIP', N'Hoạch định chi tiết: nguyên liệu', 0, 0, 0, 0, 1);
