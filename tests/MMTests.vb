@@ -443,20 +443,42 @@ Public Class MMTests
         Dim screen = Session.Open("MM43")
         Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date1 = Today
         Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date2 = Today
-        Dim box = Session.Find(Of DevExpress.XtraEditors.ButtonEdit)(Session.Find(Of Control)(screen, "AP_MItemList"), "txtID")
-        OnDialog(Of Welvotro.AP.AP_frmPrintListed)(Sub() box.PerformClick(box.Properties.Buttons(0)),
-                                                   Sub(f)
-                                                       Session.Find(Of JS_FindBar)(f, "JS_FindBar1").Find()
-                                                       Dim list = Session.Find(Of JS_GridView)(f, "dgvList")
-                                                       For i = 0 To list.RowCount - 1
-                                                           If {Material, "T38N"}.Contains(CStr(list.GetRowCellValue(i, "PrintID"))) Then list.CheckSelection.SelectRow(i, True)
-                                                       Next
-                                                       Session.Press(f, "btnSave")
-                                                   End Sub)
+        Pick(Of Welvotro.AP.AP_frmPrintListed)(screen, "AP_MItemList", Material, "T38N")
         Session.Press(screen, "btnGrid")
         Exec("DELETE FROM IM_tblEntryItem WHERE RowID = 'T38I11N'")
         Dim rows = Session.Find(Of GridView)(screen, "dgbGrid")
         Assert.Equal({Material & " 50", "T38N 7"}, Enumerable.Range(0, rows.RowCount).Where(Function(i) CStr(rows.GetRowCellValue(i, "DocumentID")) = "T38E-11").Select(Function(i) rows.GetRowCellValue(i, "ItemID") & " " & CDec(rows.GetRowCellValue(i, "QtyUM1")).ToString("0")).OrderBy(Function(l) l).ToArray())
+    End Sub
+
+    ' MM41 with one of two plans picked in its list: of the receipt's two lines, the 12 made for that plan.
+    <Fact>
+    Public Sub ProductReceived_WithOnePlanPickedShowsOnlyItsLine()
+        OrderReceived()
+        Exec("REPLACE INTO MM_tblMaster (MRowID, MasterID, MasterDate) VALUES ('T38PA', 'T38P-A', CURDATE()), ('T38PB', 'T38P-B', CURDATE())")
+        Exec("UPDATE MM_tblProductF SET MPMRowID = 'T38PA' WHERE RowID = 'T38P12'")
+        Exec("INSERT INTO MM_tblProductF (RowID, MRowID, MOMRowID, MPMRowID, FItemID, QtyUM1) VALUES ('T38P12B', 'T38E12', 'T38O11', 'T38PB', '" & Product & "', 5)")
+        Dim screen = Session.Open("MM41")
+        Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date1 = Today
+        Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date2 = Today
+        Pick(Of Welvotro.AP.AP_frmPrintList)(screen, "AP_MPListed1", "T38P-A")
+        Session.Press(screen, "btnGrid")
+        Exec("DELETE FROM MM_tblMaster WHERE MRowID IN ('T38PA', 'T38PB')")
+        Dim rows = Session.Find(Of GridView)(screen, "dgbGrid")
+        Assert.Equal({"12"}, Enumerable.Range(0, rows.RowCount).Where(Function(i) CStr(rows.GetRowCellValue(i, "DocumentID")) = "T38E-12").Select(Function(i) CDec(rows.GetRowCellValue(i, "QtyUM1")).ToString("0")))
+    End Sub
+
+    ' Ticks the codes ids in the pick dialog T of a report's list box, as the user does.
+    Private Shared Sub Pick(Of T As Form)(screen As Form, listBox As String, ParamArray ids As String())
+        Dim box = Session.Find(Of DevExpress.XtraEditors.ButtonEdit)(Session.Find(Of Control)(screen, listBox), "txtID")
+        OnDialog(Of T)(Sub() box.PerformClick(box.Properties.Buttons(0)),
+                       Sub(f)
+                           Session.Find(Of JS_FindBar)(f, "JS_FindBar1").Find()
+                           Dim list = Session.Find(Of JS_GridView)(f, "dgvList")
+                           For i = 0 To list.RowCount - 1
+                               If ids.Contains(CStr(list.GetRowCellValue(i, "PrintID"))) Then list.CheckSelection.SelectRow(i, True)
+                           Next
+                           Session.Press(f, "btnSave")
+                       End Sub)
     End Sub
 
     ' MM45's and MM46's pivot reads the table their procedure writes: on OrderReceived's receipt, the pivot file holds its document.
@@ -1289,7 +1311,8 @@ Public Class MMTests
 
     ' The documents' prints preview their lines (each template over the table its print procedure keeps): on OrderReceived's order
     ' (30 made, 12 received: 18 left), its receipt (12) and issue (50 out of the store), a return of 3, the move of 5, the request of 30,
-    ' the plan of 10 and the product's norm (2.5 a unit with 10 % loss: 2.75), the screen's print, its choice of print, the preview.
+    ' the plan of 10 and the product's norm (2.5 a unit with 10 % loss: 2.75; not yet approved, as MN lists those first), the screen's
+    ' print, its choice of print, the preview.
     <Theory>
     <InlineData("MO", "OrderID", "T38O-11", "MO2", "T38O-11", "18")>
     <InlineData("MO", "OrderID", "T38O-11", "MO3", "T38O-11", "30")>
@@ -1308,6 +1331,7 @@ Public Class MMTests
     Public Sub DocumentPrint_PreviewsTheDocumentsLines(code As String, field As String, id As String, report As String, key As String, value As String)
         OrderReceived()
         Norm()
+        Exec("UPDATE MM_tblNorm SET iApp = 1 WHERE MRowID = 'T38N1'")
         Exec("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, IsVendor) VALUES ('T38NV', 'Nhà cung cấp thử', 1)")
         JS_dtObject = Nothing
         Exec("REPLACE INTO MM_tblProduct (MRowID) VALUES ('T38E12')")

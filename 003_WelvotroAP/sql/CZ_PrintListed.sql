@@ -34,6 +34,8 @@ BEGIN
     IF EXISTS (SELECT 1 FROM information_schema.COLUMNS c WHERE c.TABLE_SCHEMA = DATABASE() AND c.TABLE_NAME = t AND c.COLUMN_NAME = 'EmpRowID') THEN SET u = CONCAT(u, ', EmpRowID'); END IF;
     -- The model and machine pickers filter on the row as M and on its category's flags as C (IsCap, IsMaint).
     IF FilterID IN ('EML', 'EEL') THEN SET j = ' M LEFT JOIN (SELECT c.MacCateID AS CateID, c.IsCap, c.IsMaint FROM EM_tblCategory c) C ON C.CateID = M.MacCateID'; END IF;
+    -- MZJ's products filter on the row as F, and each product picked takes its unit 1.
+    IF FilterID = 'MZJ' THEN SET u = ', UMID1', j = ' F'; END IF;
     IF t IS NULL THEN
         SELECT CAST('' AS CHAR(30)) AS PrintID, CAST('' AS CHAR(200)) AS PrintName, CZ_fnUnselected() AS IsSelected FROM DUAL WHERE 1 = 0;
     ELSE

@@ -43,8 +43,8 @@ BEGIN
     CALL MM_spRpt_PlanQty(Date2);
     DROP TEMPORARY TABLE IF EXISTS MM_tmpRptOut;
     CREATE TEMPORARY TABLE MM_tmpRptOut AS
-    SELECT q.MPID, q.MPDate, q.SOID, q.SODate, q.DevDateSO, q.DevDateMP, q.RItemID, q.RColorID, q.RSizeID, q.ItemID, q.ItemName1, q.ColorID,
-           q.SizeID, q.UMID1, q.QtyUM1 AS QtyRQUM1, q.QtyBA AS QtyBAUM1, q.QtyPR AS QtyPRUM1, q.QtyPO AS QtyPOUM1, q.QtyUM1 - q.QtyPR AS QtyUM1PRM,
+    SELECT q.MPID, q.MPDate, q.SOID, q.SODate, q.DevDateSO, q.DevDateMP, q.SODRowID, q.RItemID, q.RColorID, q.RSizeID, q.ItemID, q.ItemName1,
+           q.ColorID, q.SizeID, q.UMID1, q.QtyUM1 AS QtyRQUM1, q.QtyBA AS QtyBAUM1, q.QtyPR AS QtyPRUM1, q.QtyPO AS QtyPOUM1, q.QtyUM1 - q.QtyPR AS QtyUM1PRM,
            q.QtyMR AS QtyMRUM1, q.QtyMO AS QtyMOUM1, q.QtyUM1 - q.QtyMO AS QtyUM1MRM, q.QtyOR AS QtyORUM1, q.QtyOO AS QtyOOUM1,
            q.QtyUM1 - q.QtyOO AS QtyUM1ORM, q.UMID2, q.QtyUM2 AS QtyRQUM2, q.QtyBA * q.QtyUM2 / NULLIF(q.QtyUM1, 0) AS QtyBAUM2,
            q.QtyPR * q.QtyUM2 / NULLIF(q.QtyUM1, 0) AS QtyPRUM2, q.QtyPO * q.QtyUM2 / NULLIF(q.QtyUM1, 0) AS QtyPOUM2,

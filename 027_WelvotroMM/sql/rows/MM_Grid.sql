@@ -1,11 +1,13 @@
--- MM's documents in the entry map (entry panel, numbering, closing), the production orders as the order pickers list them, and the
--- grid layouts and find bars of the plan (MP), order (MO) and material clearing (MOC) screens and of the AP dialogs they open.
+-- MM's documents in the entry map (entry panel, numbering, closing), the production orders, plans, requests and materials (CLIM) as
+-- the pickers list them, and the grid layouts and find bars of the plan (MP), order (MO) and material clearing (MOC) screens and of
+-- the AP dialogs they open.
 INSERT INTO AP_tblEntryMap (TransID, TblName, IDName, DateName) VALUES ('MP', 'MM_tblMaster', 'MasterID', 'MasterDate'),
 ('MO', 'MM_tblOrder', 'OrderID', 'OrderDate'), ('MR', 'MM_tblRequire', 'RequireID', 'RequireDate'),
 ('ME', 'GA_tblEntry', 'DocumentID', 'DocumentDate'), ('MI', 'GA_tblEntry', 'DocumentID', 'DocumentDate'),
 ('MF', 'GA_tblEntry', 'DocumentID', 'DocumentDate'), ('MM', 'MM_tblMove', 'DocumentID', 'DocumentDate'),
 ('MW', 'MM_tblStatistic', 'DocumentID', 'DocumentDate');
-INSERT INTO CL_tblIDMap (CLID, TblName, KeyName, NameCol) VALUES ('MO', 'MM_vwOrderMO', 'OrderID', 'Memo1');
+INSERT INTO CL_tblIDMap (CLID, TblName, KeyName, NameCol) VALUES ('MO', 'MM_vwOrderMO', 'OrderID', 'Memo1'),
+('MP', 'MM_tblMaster', 'MasterID', 'Memo1'), ('MR', 'MM_tblRequire', 'RequireID', 'Memo1'), ('CLIM', 'CL_tblItemList', 'ItemID', 'ItemName1');
 INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly, IsCount, IsFilterRow, IsGroupPanel, IsShowFooter) VALUES
 ('MP', N'Kế hoạch triển khai', 1, 1, 1, 0, 1), ('MPT', N'Kế hoạch triển khai: hoạch định', 1, 0, 0, 0, 0),
 ('MPR', N'Kế hoạch triển khai: sản phẩm', 0, 0, 0, 0, 1), ('MPP', N'Kế hoạch triển khai: chi tiết', 0, 0, 0, 0, 1),
@@ -90,7 +92,18 @@ INSERT INTO AP_tblFindBar (FindID, DataFind, DataField, DataType, DataCaption1, 
 ('MP', 'MasterDate', 'MasterDate', 3, N'Ngày', 'Date', '=', 3), ('MP', 'iClosed', 'iClosed', 1, N'Đóng', 'Closed', '=', 4),
 ('MO', 'PeriodID', 'PeriodID', 4, N'Kỳ', 'Period', 'Like', 1), ('MO', 'OrderID', 'OrderID', 4, N'Số lệnh', 'Number', 'Like', 2),
 ('MO', 'OrderDate', 'OrderDate', 3, N'Ngày', 'Date', '=', 3), ('MO', 'iClosed', 'iClosed', 1, N'Đóng', 'Closed', '=', 4),
-('CZMO', 'OrderID', 'OrderID', 4, N'Số lệnh', 'Number', 'Like', 1), ('CZMO', 'OrderDate', 'OrderDate', 3, N'Ngày', 'Date', '=', 2);
+('CZMO', 'OrderID', 'OrderID', 4, N'Số lệnh', 'Number', 'Like', 1), ('CZMO', 'OrderDate', 'OrderDate', 3, N'Ngày', 'Date', '=', 2),
+('MN', 'FItemID', 'ItemID', 4, N'Thành phẩm', 'Product', 'Like', 1), ('MN', 'FColorID', 'FColorID', 4, N'Màu TP', 'Colour', 'Like', 2),
+('MN', 'FSizeID', 'FSizeID', 4, N'Cỡ TP', 'Size', 'Like', 3), ('MN', 'VerID', 'VerID', 4, N'Phiên bản', 'Version', 'Like', 4),
+('MN', 'iApp', 'iApp', 1, N'Duyệt (3 đã duyệt)', 'Approval (3 approved)', '<=', 5),
+('MNE', 'FItemID', 'FItemID', 4, N'Thành phẩm', 'Product', 'Like', 1), ('MNE', 'FVerID', 'FVerID', 4, N'Phiên bản', 'Version', 'Like', 2),
+('MNE', 'MItemID', 'MItemID', 4, N'Nguyên liệu', 'Material', 'Like', 3), ('MNE', 'ItemGrpID', 'ItemGrpID', 4, N'Nhóm NL', 'Material group', 'Like', 4),
+('MW', 'PeriodID', 'PeriodID', 4, N'Kỳ', 'Period', 'Like', 1), ('MW', 'DocumentID', 'DocumentID', 4, N'Số chứng từ', 'Number', 'Like', 2),
+('MW', 'DocumentDate', 'DocumentDate', 3, N'Ngày', 'Date', '=', 3), ('MW', 'MachineID', 'MachineID', 4, N'Máy', 'Machine', 'Like', 4),
+('MW', 'iClosed', 'iClosed', 1, N'Đóng', 'Closed', '=', 5);
+-- MNT (the norms' trial) lists what MNE lists.
+INSERT INTO AP_tblFindBar (FindID, DataFind, DataField, DataType, DataCaption1, DataCaption2, DataFunc, iRow)
+SELECT 'MNT', f.DataFind, f.DataField, f.DataType, f.DataCaption1, f.DataCaption2, f.DataFunc, f.iRow FROM AP_tblFindBar f WHERE f.FindID = 'MNE';
 -- The row menus: a norm's check and opening (MN); the prints of a plan (MP), request (MR) and order (MO) that their lists' handlers
 -- open for the row, and an order's material balance from the material lines of OF, OE, OI, OM and MF (MFM).
 INSERT INTO AP_tblGridMenu (GridID, MenuID, LangID, MenuText, iRow, IsGroup) VALUES
