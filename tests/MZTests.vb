@@ -349,13 +349,22 @@ Public Class MZTests
         Assert.Contains(shown, texts)
     End Sub
 
+    ' MZ12 listing every period's price lists: its find bar's period (the current one by default) typed as *, as the user does.
+    Private Shared Function InputUnitsOfEveryPeriod() As Form
+        Dim screen = Session.Open("MZ12")
+        Dim bar = Session.Find(Of JS_FindBar)(screen, "JS_FindBar1")
+        Session.Find(Of GridView)(bar, "dgvList").SetRowCellValue(0, "DataValue", "*")
+        bar.Find()
+        Return screen
+    End Function
+
     ' MZ12's Print previews the price list in focus: its lines below its period and memo.
     <Fact>
     Public Sub InputUnit_PrintsThePriceListInFocus()
         Clear()
         Exec("INSERT INTO MZ_tblInputUnit (MRowID, BranchID, PeriodID, Memo1) VALUES ('T9ZI1', '" & JS_BranchID & "', '2026/07', 'T9Z')")
         Exec("INSERT INTO MZ_tblInputUnitItem (MRowID, ItemID, CostAmt1, CostAmt2, CostAmt7) VALUES ('T9ZI1', '" & Product & "', 10, 5, 2)")
-        Dim screen = Session.Open("MZ12")
+        Dim screen = InputUnitsOfEveryPeriod()
         Dim list = Session.Find(Of GridView)(screen, "dgvList")
         list.FocusedRowHandle = Enumerable.Range(0, list.RowCount).Single(Function(i) CStr(list.GetRowCellValue(i, "Memo1")) = "T9Z")
         Application.DoEvents()
@@ -371,7 +380,7 @@ Public Class MZTests
         Clear()
         Exec("INSERT INTO MZ_tblInputUnit (MRowID, BranchID, PeriodID, Memo1) VALUES ('T9ZI1', '" & JS_BranchID & "', '2026/07', 'T9Z'), ('T9ZI2', '" & JS_BranchID & "', '2026/08', 'T9Z')")
         Exec("INSERT INTO MZ_tblInputUnitItem (MRowID, ItemID, CostAmt1, CostAmt2, CostAmt7) VALUES ('T9ZI1', '" & Product & "', 10, 5, 2), ('T9ZI2', '" & Product & "', 20, 5, 2)")
-        Dim screen = Session.Open("MZ12")
+        Dim screen = InputUnitsOfEveryPeriod()
         Dim list = Session.Find(Of JS_GridView)(screen, "dgvList")
         For Each i In Enumerable.Range(0, list.RowCount).Where(Function(r) CStr(list.GetRowCellValue(r, "Memo1")) = "T9Z")
             list.CheckSelection.SelectRow(i, True)
