@@ -400,11 +400,12 @@ Public Class MMTests
     End Sub
 
     ' The order reports run as grids on OrderReceived's order: 18 products still to receive (MM81), 26 used over the norm for the 12
-    ' (MM88), and the receipt's 12 listed (MM41).
+    ' (MM88), the receipt's 12 listed (MM41), and the order's product beside the material it holds (MM83).
     <Theory>
     <InlineData("MM81", "FItemID", "T38P", "QtyUM1OR", "18")>
     <InlineData("MM41", "FItemID", "T38P", "QtyUM1", "12")>
     <InlineData("MM88", "ItemID", "T38M", "QtyUM1D", "26")>
+    <InlineData("MM83", "ItemID", "T38M", "FItemID", "T38P")>
     Public Sub OrderReport_ShowsWhatTheOrderReceivedAndHolds(code As String, key As String, value As String, field As String, expected As String)
         OrderReceived()
         Dim screen = Session.Open(code)
@@ -413,7 +414,23 @@ Public Class MMTests
         Session.Press(screen, "btnGrid")
         Dim rows = Session.Find(Of GridView)(screen, "dgbGrid")
         Dim row = Enumerable.Range(0, rows.RowCount).Single(Function(i) CStr(rows.GetRowCellValue(i, "MOID")) = "T38O-11" AndAlso CStr(rows.GetRowCellValue(i, key)) = value)
-        Assert.Equal(expected, CDec(rows.GetRowCellValue(row, field)).ToString("0.##"))
+        Dim cell = rows.GetRowCellValue(row, field)
+        Assert.Equal(expected, If(TypeOf cell Is String, CStr(cell), CDec(cell).ToString("0.##")))
+    End Sub
+
+    ' MO's list: a row's menu offers MM83, which opens that order's balance: of its material 50 issued less 24 used.
+    <Fact>
+    Public Sub Order_RowMenuOpensTheOrdersMaterialBalance()
+        OrderReceived()
+        Dim screen = Session.Open("MO")
+        Dim list = Session.Find(Of JS_GridView)(screen, "dgvList")
+        Dim hit As New DevExpress.XtraGrid.Views.Grid.ViewInfo.GridHitInfo With {.RowHandle = Enumerable.Range(0, list.RowCount).Single(Function(i) CStr(list.GetRowCellValue(i, "OrderID")) = "T38O-11")}
+        Dim e As New PopupMenuShowingEventArgs(GridMenuType.Row, New DevExpress.XtraGrid.Menu.GridViewMenu(list), hit, Point.Empty)
+        list.MenuShowing(e)
+        e.Menu.Items.Cast(Of DevExpress.Utils.Menu.DXMenuItem).Single(Function(m) "MM83".Equals(m.Tag)).OnClick()
+        Application.DoEvents()
+        Dim rows = Session.Find(Of GridView)(screen.MdiParent.MdiChildren.OfType(Of MM.MM_rptMOBalM).Single(), "dgbGrid")
+        Assert.Equal({"T38O-11 " & Material & " 26"}, Enumerable.Range(0, rows.RowCount).Select(Function(i) rows.GetRowCellValue(i, "MOID") & " " & rows.GetRowCellValue(i, "ItemID") & " " & CDec(rows.GetRowCellValue(i, "QtyUM1D")).ToString("0")))
     End Sub
 
     ' MM43 with two materials picked in its list: the issue's lines of both.
@@ -426,20 +443,42 @@ Public Class MMTests
         Dim screen = Session.Open("MM43")
         Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date1 = Today
         Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date2 = Today
-        Dim box = Session.Find(Of DevExpress.XtraEditors.ButtonEdit)(Session.Find(Of Control)(screen, "AP_MItemList"), "txtID")
-        OnDialog(Of Welvotro.AP.AP_frmPrintListed)(Sub() box.PerformClick(box.Properties.Buttons(0)),
-                                                   Sub(f)
-                                                       Session.Find(Of JS_FindBar)(f, "JS_FindBar1").Find()
-                                                       Dim list = Session.Find(Of JS_GridView)(f, "dgvList")
-                                                       For i = 0 To list.RowCount - 1
-                                                           If {Material, "T38N"}.Contains(CStr(list.GetRowCellValue(i, "PrintID"))) Then list.CheckSelection.SelectRow(i, True)
-                                                       Next
-                                                       Session.Press(f, "btnSave")
-                                                   End Sub)
+        Pick(Of Welvotro.AP.AP_frmPrintListed)(screen, "AP_MItemList", Material, "T38N")
         Session.Press(screen, "btnGrid")
         Exec("DELETE FROM IM_tblEntryItem WHERE RowID = 'T38I11N'")
         Dim rows = Session.Find(Of GridView)(screen, "dgbGrid")
         Assert.Equal({Material & " 50", "T38N 7"}, Enumerable.Range(0, rows.RowCount).Where(Function(i) CStr(rows.GetRowCellValue(i, "DocumentID")) = "T38E-11").Select(Function(i) rows.GetRowCellValue(i, "ItemID") & " " & CDec(rows.GetRowCellValue(i, "QtyUM1")).ToString("0")).OrderBy(Function(l) l).ToArray())
+    End Sub
+
+    ' MM41 with one of two plans picked in its list: of the receipt's two lines, the 12 made for that plan.
+    <Fact>
+    Public Sub ProductReceived_WithOnePlanPickedShowsOnlyItsLine()
+        OrderReceived()
+        Exec("REPLACE INTO MM_tblMaster (MRowID, MasterID, MasterDate) VALUES ('T38PA', 'T38P-A', CURDATE()), ('T38PB', 'T38P-B', CURDATE())")
+        Exec("UPDATE MM_tblProductF SET MPMRowID = 'T38PA' WHERE RowID = 'T38P12'")
+        Exec("INSERT INTO MM_tblProductF (RowID, MRowID, MOMRowID, MPMRowID, FItemID, QtyUM1) VALUES ('T38P12B', 'T38E12', 'T38O11', 'T38PB', '" & Product & "', 5)")
+        Dim screen = Session.Open("MM41")
+        Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date1 = Today
+        Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date2 = Today
+        Pick(Of Welvotro.AP.AP_frmPrintList)(screen, "AP_MPListed1", "T38P-A")
+        Session.Press(screen, "btnGrid")
+        Exec("DELETE FROM MM_tblMaster WHERE MRowID IN ('T38PA', 'T38PB')")
+        Dim rows = Session.Find(Of GridView)(screen, "dgbGrid")
+        Assert.Equal({"12"}, Enumerable.Range(0, rows.RowCount).Where(Function(i) CStr(rows.GetRowCellValue(i, "DocumentID")) = "T38E-12").Select(Function(i) CDec(rows.GetRowCellValue(i, "QtyUM1")).ToString("0")))
+    End Sub
+
+    ' Ticks the codes ids in the pick dialog T of a report's list box, as the user does.
+    Private Shared Sub Pick(Of T As Form)(screen As Form, listBox As String, ParamArray ids As String())
+        Dim box = Session.Find(Of DevExpress.XtraEditors.ButtonEdit)(Session.Find(Of Control)(screen, listBox), "txtID")
+        OnDialog(Of T)(Sub() box.PerformClick(box.Properties.Buttons(0)),
+                       Sub(f)
+                           Session.Find(Of JS_FindBar)(f, "JS_FindBar1").Find()
+                           Dim list = Session.Find(Of JS_GridView)(f, "dgvList")
+                           For i = 0 To list.RowCount - 1
+                               If ids.Contains(CStr(list.GetRowCellValue(i, "PrintID"))) Then list.CheckSelection.SelectRow(i, True)
+                           Next
+                           Session.Press(f, "btnSave")
+                       End Sub)
     End Sub
 
     ' MM45's and MM46's pivot reads the table their procedure writes: on OrderReceived's receipt, the pivot file holds its document.
@@ -1272,7 +1311,8 @@ Public Class MMTests
 
     ' The documents' prints preview their lines (each template over the table its print procedure keeps): on OrderReceived's order
     ' (30 made, 12 received: 18 left), its receipt (12) and issue (50 out of the store), a return of 3, the move of 5, the request of 30,
-    ' the plan of 10 and the product's norm (2.5 a unit with 10 % loss: 2.75), the screen's print, its choice of print, the preview.
+    ' the plan of 10 and the product's norm (2.5 a unit with 10 % loss: 2.75; not yet approved, as MN lists those first), the screen's
+    ' print, its choice of print, the preview.
     <Theory>
     <InlineData("MO", "OrderID", "T38O-11", "MO2", "T38O-11", "18")>
     <InlineData("MO", "OrderID", "T38O-11", "MO3", "T38O-11", "30")>
@@ -1291,6 +1331,7 @@ Public Class MMTests
     Public Sub DocumentPrint_PreviewsTheDocumentsLines(code As String, field As String, id As String, report As String, key As String, value As String)
         OrderReceived()
         Norm()
+        Exec("UPDATE MM_tblNorm SET iApp = 1 WHERE MRowID = 'T38N1'")
         Exec("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, IsVendor) VALUES ('T38NV', 'Nhà cung cấp thử', 1)")
         JS_dtObject = Nothing
         Exec("REPLACE INTO MM_tblProduct (MRowID) VALUES ('T38E12')")

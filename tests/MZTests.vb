@@ -157,6 +157,20 @@ Public Class MZTests
         Assert.Equal({"0"}, Rows("SELECT CONCAT(ROUND(SUM(CostAmt)), '') FROM IM_tblEntryItem WHERE MRowID = 'T9ZE'"))
     End Sub
 
+    ' MZ92 for data set 2 after data set 1: each set keeps its own costs of the period.
+    <Fact>
+    Public Sub RealCost_ARunForDataSet2LeavesDataSet1sCosts()
+        Clear()
+        Exec("REPLACE INTO GA_tblEntry (MRowID, DocumentDate, TransID) VALUES ('T9ZD', '2026-12-10', 'II')")
+        Exec("REPLACE INTO IM_tblEntryItem (RowID, MRowID, ItemID, JobID, QtyUM1, IsInput) VALUES ('T9ZD1', 'T9ZD', '" & Product & "', 'J9Z', 10, 1)")
+        Using screen As New MZ_frmRealCost
+            For Each d As Byte In {1, 2}
+                Assert.True(screen.RunCalc(New JS_ParaFR With {.Date1 = #12/1/2026#, .Date2 = #12/31/2026#, .iData = d, .BranchID = ""}))
+            Next
+        End Using
+        Assert.Equal({"1", "2"}, Rows("SELECT iData FROM MZ_tblRealCost WHERE ItemID = '" & Product & "' ORDER BY iData"))
+    End Sub
+
     ' MZ92 from its menu: J9Z's 1200 of materials in 2026/05 go to 10 T9ZP and 30 T9ZQ by the basis picked for 621: by quantity in
     ' unit 1 300 and 900; by the norm price of 621 (10 and 5 a unit, MZ12) 100 : 150, so 480 and 720.
     <Fact>
@@ -335,13 +349,22 @@ Public Class MZTests
         Assert.Contains(shown, texts)
     End Sub
 
+    ' MZ12 listing every period's price lists: its find bar's period (the current one by default) typed as *, as the user does.
+    Private Shared Function InputUnitsOfEveryPeriod() As Form
+        Dim screen = Session.Open("MZ12")
+        Dim bar = Session.Find(Of JS_FindBar)(screen, "JS_FindBar1")
+        Session.Find(Of GridView)(bar, "dgvList").SetRowCellValue(0, "DataValue", "*")
+        bar.Find()
+        Return screen
+    End Function
+
     ' MZ12's Print previews the price list in focus: its lines below its period and memo.
     <Fact>
     Public Sub InputUnit_PrintsThePriceListInFocus()
         Clear()
         Exec("INSERT INTO MZ_tblInputUnit (MRowID, BranchID, PeriodID, Memo1) VALUES ('T9ZI1', '" & JS_BranchID & "', '2026/07', 'T9Z')")
         Exec("INSERT INTO MZ_tblInputUnitItem (MRowID, ItemID, CostAmt1, CostAmt2, CostAmt7) VALUES ('T9ZI1', '" & Product & "', 10, 5, 2)")
-        Dim screen = Session.Open("MZ12")
+        Dim screen = InputUnitsOfEveryPeriod()
         Dim list = Session.Find(Of GridView)(screen, "dgvList")
         list.FocusedRowHandle = Enumerable.Range(0, list.RowCount).Single(Function(i) CStr(list.GetRowCellValue(i, "Memo1")) = "T9Z")
         Application.DoEvents()
@@ -357,7 +380,7 @@ Public Class MZTests
         Clear()
         Exec("INSERT INTO MZ_tblInputUnit (MRowID, BranchID, PeriodID, Memo1) VALUES ('T9ZI1', '" & JS_BranchID & "', '2026/07', 'T9Z'), ('T9ZI2', '" & JS_BranchID & "', '2026/08', 'T9Z')")
         Exec("INSERT INTO MZ_tblInputUnitItem (MRowID, ItemID, CostAmt1, CostAmt2, CostAmt7) VALUES ('T9ZI1', '" & Product & "', 10, 5, 2), ('T9ZI2', '" & Product & "', 20, 5, 2)")
-        Dim screen = Session.Open("MZ12")
+        Dim screen = InputUnitsOfEveryPeriod()
         Dim list = Session.Find(Of JS_GridView)(screen, "dgvList")
         For Each i In Enumerable.Range(0, list.RowCount).Where(Function(r) CStr(list.GetRowCellValue(r, "Memo1")) = "T9Z")
             list.CheckSelection.SelectRow(i, True)
