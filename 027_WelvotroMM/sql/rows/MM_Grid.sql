@@ -104,11 +104,14 @@ INSERT INTO AP_tblFindBar (FindID, DataFind, DataField, DataType, DataCaption1, 
 -- MNT (the norms' trial) lists what MNE lists.
 INSERT INTO AP_tblFindBar (FindID, DataFind, DataField, DataType, DataCaption1, DataCaption2, DataFunc, iRow)
 SELECT 'MNT', f.DataFind, f.DataField, f.DataType, f.DataCaption1, f.DataCaption2, f.DataFunc, f.iRow FROM AP_tblFindBar f WHERE f.FindID = 'MNE';
--- The row menus: a norm's check and opening (MN); the prints of a plan (MP), request (MR) and order (MO) that their lists' handlers
--- open for the row, and an order's material balance from the material lines of OF, OE, OI, OM and MF (MFM).
+-- The row menus: a norm's check and opening, and the item's properties sheet and catalogue on SO's and OO's lines (MN); the prints
+-- of a plan (MP), request (MR) and order (MO) that their lists' handlers open for the row, and an order's material balance from the
+-- material lines of OF, OE, OI, OM and MF (MFM).
 INSERT INTO AP_tblGridMenu (GridID, MenuID, LangID, MenuText, iRow, IsGroup) VALUES
 ('MN', 'MNS', 'VN', N'Kiểm tra định mức', 1, 0), ('MN', 'MNO', 'VN', N'Mở định mức', 2, 0),
+('MN', 'CLIPR', 'VN', N'Thuộc tính sản phẩm', 3, 0), ('MN', 'CLI', 'VN', N'Danh mục hàng hóa vật tư', 4, 0),
 ('MN', 'MNS', 'EG', 'Check norms', 1, 0), ('MN', 'MNO', 'EG', 'Open norm', 2, 0),
+('MN', 'CLIPR', 'EG', 'Product properties', 3, 0), ('MN', 'CLI', 'EG', 'Item list', 4, 0),
 ('MP', 'MM61', 'VN', N'Tình trạng Kế hoạch triển khai', 1, 0), ('MP', 'MM62', 'VN', N'Tiến độ thực hiện KHTK', 2, 0),
 ('MP', 'MM63', 'VN', N'KHTK: Phân bổ SX/GC (theo Yêu cầu)', 3, 0), ('MP', 'MM64', 'VN', N'KHTK: Phân bổ SX/GC (theo Lệnh/Đơn)', 4, 0),
 ('MP', 'MM68', 'VN', N'Tổng kết kế hoạch triển khai', 5, 0), ('MP', 'MM69', 'VN', N'Lịch trình triển khai', 6, 0),
