@@ -412,16 +412,21 @@ Public Class DMTests
         screen.Close()
     End Sub
 
+    ' The report (DM15 or DM12) loaded over the last ten days of account 131T7, after a document of 40 on it.
+    Private Shared Function Loaded(code As String) As Form
+        Clear()
+        Document(40)
+        Loaded = Session.Open(code)
+        Session.Find(Of AP_ucPeriodDate)(Loaded, "AP_PeriodDate1").Date1 = Today.AddDays(-10)
+        Session.Find(Of AP_ucPeriodDate)(Loaded, "AP_PeriodDate1").Date2 = Today
+        Session.Find(Of AP_ucPrintListed)(Loaded, "AP_AcctListed1").Text = "131T7"
+        Session.Press(Loaded, "btnGrid")
+    End Function
+
     ' A double-click on a document of DM15 (debt by staff) opens that document's ledger (DM12) on it: the 10 days' payment.
     <Fact>
     Public Sub DebtByStaffOpensTheDocumentsLedger()
-        Clear()
-        Document(40)
-        Dim screen = Session.Open("DM15")
-        Session.Find(Of AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date1 = Today.AddDays(-10)
-        Session.Find(Of AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date2 = Today
-        Session.Find(Of AP_ucPrintListed)(screen, "AP_AcctListed1").Text = "131T7"
-        Session.Press(screen, "btnGrid")
+        Dim screen = Loaded("DM15")
         DoubleClick(Session.Find(Of GridView)(screen, "dgbGrid"), 0, "RefID")
         Dim ledger = screen.MdiParent.MdiChildren.OfType(Of DM_rptARDebtLedger).Single()
         Dim grid = Session.Find(Of GridView)(ledger, "dgbGrid1")
@@ -433,13 +438,7 @@ Public Class DMTests
     ' A double-click on a DM12 row's object opens its ledger (DM13) on that row's object and account.
     <Fact>
     Public Sub DocumentLedgerOpensTheObjectsLedgerOnItsAccount()
-        Clear()
-        Document(40)
-        Dim screen = Session.Open("DM12")
-        Session.Find(Of AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date1 = Today.AddDays(-10)
-        Session.Find(Of AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date2 = Today
-        Session.Find(Of AP_ucPrintListed)(screen, "AP_AcctListed1").Text = "131T7"
-        Session.Press(screen, "btnGrid")
+        Dim screen = Loaded("DM12")
         DoubleClick(Session.Find(Of GridView)(screen, "dgbGrid1"), 0, "DebtObjID")
         Dim ledger = screen.MdiParent.MdiChildren.OfType(Of DM_rptARLedger).Single()
         Assert.Equal("131T7 T7O", Session.Find(Of AP_ucPrintListed)(ledger, "AP_AcctListed1").Text & " " & Session.Find(Of Object)(ledger, "AP_ObjectListed1").Text)
