@@ -430,15 +430,7 @@ Public Class PMTests
     <InlineData("PC")>
     <InlineData("PM89")>
     Public Sub Screen_OpensFromTheMenu(code As String)
-        Dim failed As Exception = Nothing
-        Dim handler As Threading.ThreadExceptionEventHandler = Sub(s, e) failed = e.Exception
-        AddHandler Application.ThreadException, handler
-        Try
-            Assert.True(Session.Open(code).Visible)
-        Finally
-            RemoveHandler Application.ThreadException, handler
-        End Try
-        Assert.Null(failed)
+        Assert.Null(Session.Thrown(Sub() Assert.True(Session.Open(code).Visible)))
     End Sub
     ' The screen (PO or PR) in add with the header boxes and its first line's cells entered as the user enters them ("name=value": a
     ' box, or a cell of the item grid), then saved with every message answered.

@@ -73,6 +73,19 @@ Public Class Session
         Next
     End Sub
 
+    ''' <summary>Does what the user does on the screens, and returns the first exception that the window thread reported meanwhile (Nothing with none).</summary>
+    Public Shared Function Thrown(act As Action) As Exception
+        Dim failed As Exception = Nothing
+        Dim handler As Threading.ThreadExceptionEventHandler = Sub(s, e) If failed Is Nothing Then failed = e.Exception
+        AddHandler Application.ThreadException, handler
+        Try
+            act()
+        Finally
+            RemoveHandler Application.ThreadException, handler
+        End Try
+        Return failed
+    End Function
+
     ''' <summary>Presses a button of the screen (the action bar's btnAdd, btnSave, ...) as the user does.</summary>
     Public Shared Sub Press(screen As Control, button As String)
         Dim pressed = Find(Of Button)(screen, button)

@@ -38,19 +38,11 @@ Public Class StartTests
 
     <Fact>
     Public Sub SetupLoad_LoadsTheSharedListsThatIstAndDzaReadOpenedFirst()
-        Dim failed As Exception = Nothing
-        Dim handler As Threading.ThreadExceptionEventHandler = Sub(s, e) failed = e.Exception
-        AddHandler Application.ThreadException, handler
-        Try
-            For Each code In {"IST", "DZA"}
-                JS_dtItem = Nothing : JS_dtOrgl = Nothing : JS_dtAcct = Nothing : JS_dtProj = Nothing : JS_dtJob = Nothing : JS_dtCost = Nothing
-                Program.SetupLoad()
-                Session.Open(code).Dispose()
-            Next
-        Finally
-            RemoveHandler Application.ThreadException, handler
-        End Try
-        Assert.Null(failed)
+        For Each code In {"IST", "DZA"}
+            JS_dtItem = Nothing : JS_dtOrgl = Nothing : JS_dtAcct = Nothing : JS_dtProj = Nothing : JS_dtJob = Nothing : JS_dtCost = Nothing
+            Program.SetupLoad()
+            Assert.Null(Session.Thrown(Sub() Session.Open(code).Dispose()))
+        Next
     End Sub
 
 End Class
