@@ -1,12 +1,14 @@
 -- A document's number, status and approvals, for every module's documents (AP_EntryBar over AP_clsEntryBar, AP_frmReID,
 -- AP_frmEntryClose): AP_tblEntryMap names, per TransID, the table that holds the documents (keyed by MRowID, with TransID,
--- Memo1, iApp, iClosed, CreatorID, CreatedDate) and its number and date columns. A part adds a row for each of its documents.
+-- Memo1, iApp, iClosed, CreatorID, CreatedDate) and its number and date columns. A part adds a row for each of its documents;
+-- ProgrFn names the part's function (MRowID) that gives how far such a document is carried out, in percent, where it tracks it.
 
 CREATE TABLE AP_tblEntryMap (
     TransID   VARCHAR(10) NOT NULL PRIMARY KEY,
     TblName   VARCHAR(64) NOT NULL,
     IDName    VARCHAR(64) NOT NULL,
-    DateName  VARCHAR(64) NOT NULL
+    DateName  VARCHAR(64) NOT NULL,
+    ProgrFn   VARCHAR(64) NOT NULL DEFAULT ''
 );
 
 CREATE TABLE AP_tblApprovedLog (
@@ -26,11 +28,11 @@ DELIMITER //
 
 -- The document's number, date, memo, approval and closing status, creator (no map row for TransID: no row), and UserID's part in
 -- its approval (AP_frmApproval): IsMnger (manages the creator), iUserLevel (level in AD_tblApproval), iUserApp (0 no approver,
--- 1 may approve, 2 has approved), ProgrPer (how far the document is carried out: not tracked, 0).
+-- 1 may approve, 2 has approved), ProgrPer (how far the document is carried out, by the map's ProgrFn; not tracked, 0).
 CREATE PROCEDURE AP_spEntryBar_Get(IN TransID VARCHAR(10), IN UserID VARCHAR(20), IN MRowID VARCHAR(20))
 BEGIN
-    DECLARE t VARCHAR(64); DECLARE k VARCHAR(64); DECLARE d VARCHAR(64);
-    SELECT m.TblName, m.IDName, m.DateName INTO t, k, d FROM AP_tblEntryMap m WHERE m.TransID = TransID;
+    DECLARE t VARCHAR(64); DECLARE k VARCHAR(64); DECLARE d VARCHAR(64); DECLARE f VARCHAR(64);
+    SELECT m.TblName, m.IDName, m.DateName, m.ProgrFn INTO t, k, d, f FROM AP_tblEntryMap m WHERE m.TransID = TransID;
     IF t IS NULL THEN
         SELECT '' AS MRowID, '' AS DocumentID, NULL AS DocumentDate, '' AS Memo1, 0 AS iApp, 0 AS iClosed, '' AS CreatorID,
                NULL AS CreatedDate, 0 AS IsMnger, 0 AS iUserLevel, 0 AS iUserApp, 0 AS ProgrPer FROM DUAL WHERE 1 = 0;
@@ -40,12 +42,17 @@ BEGIN
                              'e.Memo1, e.iApp, e.iClosed, e.CreatorID, e.CreatedDate FROM `', t, '` e WHERE e.MRowID = ?');
         SET @AP_m = MRowID;
         PREPARE AP_stmt FROM @AP_sql; EXECUTE AP_stmt USING @AP_m; DEALLOCATE PREPARE AP_stmt;
+        SET @AP_p = 0;
+        IF f <> '' THEN
+            SET @AP_sql = CONCAT('SELECT IFNULL(`', f, '`(?), 0) INTO @AP_p');
+            PREPARE AP_stmt FROM @AP_sql; EXECUTE AP_stmt USING @AP_m; DEALLOCATE PREPARE AP_stmt;
+        END IF;
         SELECT b.*, EXISTS (SELECT 1 FROM AD_tblUserMng g WHERE g.MngerID = UserID AND g.UserID = b.CreatorID) AS IsMnger,
                IFNULL(a.iLevel, 0) AS iUserLevel,
                CASE WHEN a.iLevel IS NULL THEN 0
                     WHEN (SELECT l.iApp FROM AP_tblApprovedLog l WHERE l.MRowID = b.MRowID AND l.CreatorID = UserID ORDER BY l.iRowID DESC LIMIT 1) = 1 THEN 2
                     ELSE 1 END AS iUserApp,
-               0 AS ProgrPer
+               @AP_p AS ProgrPer
           FROM AP_tmpEntryBar b
           LEFT JOIN (SELECT MAX(p.iLevel) AS iLevel FROM AD_tblApproval p WHERE p.TransID = TransID AND p.UserID = UserID) a ON a.iLevel IS NOT NULL;
         DROP TEMPORARY TABLE AP_tmpEntryBar;
