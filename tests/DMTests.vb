@@ -65,6 +65,34 @@ Public Class DMTests
         Assert.Equal({"T7B"}, Rows("SELECT BankID FROM DM_tblCredit WHERE CreditID = 'T7C1'"))
     End Sub
 
+    ' F3 on a debt document's credit box (DM_slkCredit) finds the contracts its drop-down lists; the one picked fills the box.
+    <Fact>
+    Public Sub CreditBoxF3FindsTheContracts()
+        Clear()
+        Exec("INSERT IGNORE INTO DM_tblCredit (CreditID, AcctID, BankID, Memo1) VALUES ('T7C3', '3417', 'T7O', 'Vay thử')")
+        Dim screen = Session.Open("DM")
+        Session.Press(screen, "btnAdd")
+        Dim box = Session.Find(Of Control)(screen, "slkCreditID")
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   Dim f = Application.OpenForms.OfType(Of AP_frmPrintList).FirstOrDefault(Function(x) x.Visible)
+                                   If f Is Nothing Then Return
+                                   timer.Stop()
+                                   Try
+                                       Session.Find(Of JS_FindBar)(f, "JS_FindBar1").Find()
+                                       Dim list = Session.Find(Of JS_GridView)(f, "dgvList")
+                                       list.FocusedRowHandle = Enumerable.Range(0, list.RowCount).Single(Function(i) CStr(list.GetRowCellValue(i, "PrintID")) = "T7C3")
+                                       Session.Press(f, "btnSave")
+                                   Finally
+                                       If f.DialogResult = DialogResult.None Then f.DialogResult = DialogResult.Cancel
+                                   End Try
+                               End Sub
+        timer.Start()
+        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(box, {New KeyEventArgs(Keys.F3)})
+        timer.Dispose()
+        Assert.Equal("T7C3", box.Text)
+    End Sub
+
     <Fact>
     Public Sub DocumentWithJournalLinesIsNotDeleted()
         Clear()

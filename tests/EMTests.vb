@@ -82,6 +82,23 @@ Public Class EMTests
         Assert.Equal(0, CInt(Value("SELECT iWork FROM EM_tblWork WHERE WorkID = 'T9WA' AND WorkName1 = 'Tra dầu máy'")))
     End Sub
 
+    ' EWL deletes a job no order uses, and refuses one that an order (EO) keeps as its template.
+    <Fact>
+    Public Sub Work_DeletedOnItsScreenUnlessAnOrderUsesIt()
+        Exec("DELETE FROM EM_tblOrder WHERE MRowID = 'T9WO'")
+        Exec("REPLACE INTO EM_tblWork (WorkID, WorkName1) VALUES ('T9WU', 'Đang dùng'), ('T9WN', 'Không dùng')")
+        Exec("INSERT INTO EM_tblOrder (MRowID, OrderID, WorkID) VALUES ('T9WO', 'T9WO', 'T9WU')")
+        Using Session.Answer(DialogResult.Yes)
+            For Each id In {"T9WU", "T9WN"}
+                Dim screen = Session.Open("EWL")
+                Dim list = ListOf(Of EM_clsWork)(screen)
+                list.ListBind.Position = list.ListData.Rows.IndexOf(list.ListData.Rows.Cast(Of DataRow).Single(Function(r) CStr(r("WorkID")) = id))
+                Session.Press(screen, "btnDel")
+            Next
+        End Using
+        Assert.Equal("T9WU", Value("SELECT GROUP_CONCAT(WorkID) FROM EM_tblWork WHERE WorkID IN ('T9WU', 'T9WN')"))
+    End Sub
+
     <Fact>
     Public Sub Plan_CalcDatesFollowTheJobsCycleAfterTheLastResult()
         Dim d1 = CDate(Value("SELECT Date1 FROM AD_tblPeriodList WHERE PeriodID = '" & JS_PeriodID & "'"))

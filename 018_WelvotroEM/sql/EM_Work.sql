@@ -126,9 +126,10 @@ BEGIN
     UPDATE EM_tblWorkItem i SET i.WorkID = WorkID, i.SessionID = '' WHERE i.SessionID = IFNULL(SessionID, '') AND i.SessionID <> '';
 END //
 
+-- A job is in use while an order (EO) keeps it as its template.
 CREATE PROCEDURE EM_spWork_Ref(IN WorkID VARCHAR(20))
 BEGIN
-    SELECT 0 AS RefCounted;
+    SELECT COUNT(*) AS RefCounted FROM EM_tblOrder o WHERE o.WorkID = WorkID;
 END //
 
 CREATE PROCEDURE EM_spWork_Del(IN MenuID VARCHAR(10), IN WorkID VARCHAR(20))

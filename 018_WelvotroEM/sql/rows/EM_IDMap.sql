@@ -2,7 +2,7 @@
 INSERT INTO CL_tblIDMap (CLID, TblName, KeyName, NameCol) VALUES
 ('EMC', 'EM_tblCategory', 'MacCateID', 'MacCateName1'), ('EML', 'EM_tblModel', 'ModelID', 'ModelName1'),
 ('EEL', 'EM_tblMachine', 'MachineID', 'MachineName1'), ('EMG', 'EM_tblProdLine', 'ProdLineID', 'ProdLineName1'),
-('ESL', 'EM_tblSpot', 'SpotID', 'SpotName1'),
+('ESL', 'EM_tblSpot', 'SpotID', 'SpotName1'), ('EJL', 'EM_tblService', 'ServiceID', 'ServiceName1'),
 -- the pick dialogs: machines (MM56/57's EMM) and work templates (EO's EWL).
 ('EMM', 'EM_tblMachine', 'MachineID', 'MachineName1'), ('EWL', 'EM_tblWork', 'WorkID', 'WorkName1');
 -- EM's documents in AP_tblEntryMap: their numbering (AD_clsTransCode with no table), re-numbering (AP_frmReID) and status panel.
