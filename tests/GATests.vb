@@ -67,6 +67,28 @@ Public Class GATests
         screen.Close()
     End Sub
 
+    ' GJ for a user who is no administrator, with iSPC 2 on GJ (A in the list's Except, the user's own right): their entry is found,
+    ' another user's is not.
+    <Fact>
+    Public Sub JournalList_WithISPC2_ShowsAUserWhoIsNoAdministratorTheirOwnEntriesAlone()
+        Session.UserAdd("TGAU1", "pw", False)
+        Exec("REPLACE INTO AD_tblMenuAllow (UserID, BranchID, MenuID, IsRun, IsAdd, IsEdit, iSPC) VALUES ('TGAU1', '" & JS_BranchID & "', 'GJ', 1, 1, 1, 2)")
+        Entry("TGA-U1", 0)
+        Entry("TGA-U2", 0)
+        Exec("UPDATE GA_tblEntry SET BranchID = '" & JS_BranchID & "', CreatorID = IF(MRowID = 'TGA-U1', 'TGAU1', 'ADMIN') WHERE MRowID IN ('TGA-U1', 'TGA-U2')")
+        Assert.True(frmLogin.LogIn("TGAU1", "pw"))
+        Try
+            Dim screen = Session.Open("GJ")
+            Assert.Null(Session.Thrown(Sub() Session.Press(Session.Find(Of JS_FindBar)(screen, "JS_FindBar1"), "btnFind")))
+            Dim found = Cells(Session.Find(Of GridView)(screen, "dgvList"), "DocumentID")
+            Assert.Contains("TGA-U1", found)
+            Assert.DoesNotContain("TGA-U2", found)
+            screen.Close()
+        Finally
+            frmLogin.LogIn("ADMIN", "admin123")
+        End Try
+    End Sub
+
     ' Two of the three accounts picked in the trial balance's account list: their rows alone.
     <Fact>
     Public Sub Trial_WithTwoOfThreeAccountsPicked_ListsThoseTwo()

@@ -63,7 +63,7 @@ CREATE TABLE CB_tblRequireDetail (
 
 DELIMITER //
 
--- The list of one menu (DP or DR); the find bar's Where uses R (the request) and A (the creator's rights on the menu). ProcPer: the
+-- The list of one menu (DP or DR); the find bar's Where uses R (the request) and A (the user's right on the menu for its branch). ProcPer: the
 -- percent of the request that the vouchers taking it over (their lines carrying its PRMRowID) have paid or collected.
 CREATE PROCEDURE CB_spRequire_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
@@ -76,11 +76,10 @@ BEGIN
         'q.CreatorID, q.CreatedDate ',
         'FROM CB_tblRequire q LEFT JOIN CL_tblObjectList o ON o.ObjectID = q.ObjectID ',
         'LEFT JOIN CL_tblPRTypeList t ON t.PRTypeID = q.PRTypeID LEFT JOIN CL_tblObjectBank b ON b.MRowID = q.BankRowID) R ',
-        'JOIN (SELECT x.MRowID, IFNULL(m.iSPC, 0) AS iSPC FROM CB_tblRequire x LEFT JOIN AD_tblMenuAllow m ',
-        'ON m.UserID = x.CreatorID AND m.BranchID = x.BranchID AND m.MenuID = x.TransID) A ON A.MRowID = R.MRowID ',
+        'LEFT JOIN (SELECT a.BranchID AS aBranchID, a.iSPC FROM AD_tblMenuAllow a WHERE a.UserID = ? AND a.MenuID = ?) A ON A.aBranchID = R.BranchID ',
         IFNULL(`Where`, ''), ' ORDER BY R.DocumentDate, R.DocumentID');
     PREPARE CB_stmt FROM @CB_sql;
-    EXECUTE CB_stmt;
+    EXECUTE CB_stmt USING UserID, TransID;
     DEALLOCATE PREPARE CB_stmt;
 END //
 

@@ -15,7 +15,7 @@ CREATE TABLE CB_tblVoucher (
 
 DELIMITER //
 
--- The vouchers of TransID that Where selects (G the voucher, A the creator's rights on the menu).
+-- The vouchers of TransID that Where selects (G the voucher, A the user's right on the menu for the voucher's branch).
 CREATE PROCEDURE CB_spVoucher_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
     SET @CB_TransID = TransID;
@@ -33,11 +33,10 @@ BEGIN
         'LEFT JOIN CL_tblPRTypeList t ON t.PRTypeID = e.PRTypeID ',
         'LEFT JOIN GA_tblEntryDev v ON v.MRowID = e.MRowID AND v.SessionID = '''' LEFT JOIN CL_tblObjectBank b ON b.MRowID = v.BankRowID ',
         'WHERE e.TransID = ?) G ',
-        'JOIN (SELECT x.MRowID, IFNULL(m.iSPC, 0) AS iSPC FROM GA_tblEntry x LEFT JOIN AD_tblMenuAllow m ',
-        'ON m.UserID = x.CreatorID AND m.BranchID = x.BranchID AND m.MenuID = x.TransID) A ON A.MRowID = G.MRowID ',
+        'LEFT JOIN (SELECT a.BranchID AS aBranchID, a.iSPC FROM AD_tblMenuAllow a WHERE a.UserID = ? AND a.MenuID = ?) A ON A.aBranchID = G.BranchID ',
         IFNULL(`Where`, ''), ' ORDER BY G.DocumentDate, G.DocumentID');
     PREPARE CB_stmt FROM @CB_sql;
-    EXECUTE CB_stmt USING @CB_TransID;
+    EXECUTE CB_stmt USING @CB_TransID, UserID, @CB_TransID;
     DEALLOCATE PREPARE CB_stmt;
 END //
 

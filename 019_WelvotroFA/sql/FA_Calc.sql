@@ -79,7 +79,7 @@ END //
 -- Prepaid-cost allocation vouchers.
 CREATE PROCEDURE FA_spPreCostAllo_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
-    CALL FA_pEntry_Find(TransID, `Where`);
+    CALL FA_pEntry_Find(UserID, TransID, `Where`);
 END //
 
 CREATE PROCEDURE FA_spPreCostAllo_Save(IN MRowID VARCHAR(20), IN DocumentID VARCHAR(50), IN DocumentDate DATE, IN Memo1 VARCHAR(250),
@@ -111,14 +111,16 @@ BEGIN
     CALL FA_spPreCostAllo_Get(BranchID, vDate2, iData);
 END //
 
--- Asset counts (FST).
+-- Asset counts (FST); A is the user's right on the menu (TransID) for the count's branch, read by a non-administrator's Except.
 CREATE PROCEDURE FA_spRecord_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
     SET @FA_sql = CONCAT('SELECT G.* FROM (SELECT r.MRowID, r.RecordID, r.RecordDate, DATE_FORMAT(r.RecordDate, ''%Y/%m'') AS PeriodID, r.Memo1, r.Memo2, r.DepartID, ',
         'IFNULL(o.ObjectName1, '''') AS DepartName, r.BranchID, r.iData, r.iApp, r.iClosed, r.CreatorID ',
-        'FROM FA_tblRecord r LEFT JOIN CL_tblObjectList o ON o.ObjectID = r.DepartID) G ', IFNULL(`Where`, ''), ' ORDER BY G.RecordDate, G.RecordID');
+        'FROM FA_tblRecord r LEFT JOIN CL_tblObjectList o ON o.ObjectID = r.DepartID) G ',
+        'LEFT JOIN (SELECT a.BranchID AS aBranchID, a.iSPC FROM AD_tblMenuAllow a WHERE a.UserID = ? AND a.MenuID = ?) A ON A.aBranchID = G.BranchID ',
+        IFNULL(`Where`, ''), ' ORDER BY G.RecordDate, G.RecordID');
     PREPARE FA_stmt FROM @FA_sql;
-    EXECUTE FA_stmt;
+    EXECUTE FA_stmt USING UserID, TransID;
     DEALLOCATE PREPARE FA_stmt;
 END //
 

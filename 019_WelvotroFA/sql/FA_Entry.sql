@@ -66,8 +66,9 @@ CREATE TABLE FA_tblEntryDetail (
 
 DELIMITER //
 
--- The voucher headers of TransID as the FA screens read them (G in their Where; A.iSPC for a non-administrator's).
-CREATE PROCEDURE FA_pEntry_Find(IN TransID VARCHAR(10), IN `Where` TEXT)
+-- The voucher headers of TransID as the FA screens read them (G in their Where; A, the user's right on the menu for the
+-- voucher's branch, for a non-administrator's).
+CREATE PROCEDURE FA_pEntry_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
     SET @FA_sql = CONCAT('SELECT G.* FROM (',
         'SELECT e.MRowID, e.DocumentID, e.DocumentDate, DATE_FORMAT(e.DocumentDate, ''%Y/%m'') AS PeriodID, f.DebtDate, e.Memo1, e.Memo2, e.ObjectID, IFNULL(o.ObjectName1, '''') AS ObjectName1, ',
@@ -89,11 +90,10 @@ BEGIN
         'LEFT JOIN GA_tblEntryDev v ON v.MRowID = e.MRowID AND v.SessionID = '''' ',
         'LEFT JOIN CL_tblObjectList o ON o.ObjectID = e.ObjectID ',
         'WHERE e.TransID = ?) G ',
-        'JOIN (SELECT x.MRowID, IFNULL(m.iSPC, 0) AS iSPC FROM GA_tblEntry x LEFT JOIN AD_tblMenuAllow m ',
-        'ON m.UserID = x.CreatorID AND m.BranchID = x.BranchID AND m.MenuID = x.TransID) A ON A.MRowID = G.MRowID ', IFNULL(`Where`, ''),
-        ' ORDER BY G.DocumentDate, G.DocumentID');
+        'LEFT JOIN (SELECT a.BranchID AS aBranchID, a.iSPC FROM AD_tblMenuAllow a WHERE a.UserID = ? AND a.MenuID = ?) A ON A.aBranchID = G.BranchID ',
+        IFNULL(`Where`, ''), ' ORDER BY G.DocumentDate, G.DocumentID');
     PREPARE FA_stmt FROM @FA_sql;
-    EXECUTE FA_stmt USING TransID;
+    EXECUTE FA_stmt USING TransID, UserID, TransID;
     DEALLOCATE PREPARE FA_stmt;
 END //
 
@@ -266,7 +266,7 @@ END //
 -- Purchase (FN) and return (FT).
 CREATE PROCEDURE FA_spPurchase_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
-    CALL FA_pEntry_Find(TransID, `Where`);
+    CALL FA_pEntry_Find(UserID, TransID, `Where`);
 END //
 
 CREATE PROCEDURE FA_spPurchase_Save(IN MRowID VARCHAR(20), IN DocumentID VARCHAR(50), IN DocumentDate DATE, IN Memo1 VARCHAR(250),
@@ -311,7 +311,7 @@ END //
 -- Adjustment (FA), opening balance (FB) and depreciation (FP).
 CREATE PROCEDURE FA_spAdjust_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
-    CALL FA_pEntry_Find(TransID, `Where`);
+    CALL FA_pEntry_Find(UserID, TransID, `Where`);
 END //
 
 CREATE PROCEDURE FA_spAdjust_Save(IN MRowID VARCHAR(20), IN DocumentID VARCHAR(50), IN DocumentDate DATE, IN Memo1 VARCHAR(250),
@@ -349,7 +349,7 @@ END //
 -- Liquidation (FS): the asset leaves at its cost and accumulated depreciation to date.
 CREATE PROCEDURE FA_spLiquidation_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
-    CALL FA_pEntry_Find(TransID, `Where`);
+    CALL FA_pEntry_Find(UserID, TransID, `Where`);
 END //
 
 CREATE PROCEDURE FA_spLiquidation_Save(IN MRowID VARCHAR(20), IN DocumentID VARCHAR(50), IN DocumentDate DATE, IN Memo1 VARCHAR(250),

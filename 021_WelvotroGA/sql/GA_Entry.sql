@@ -118,7 +118,8 @@ CREATE TABLE GA_tblChecking (
 
 DELIMITER //
 
--- The vouchers of one menu; the find bar's Where uses G (the voucher with its object's name and period).
+-- The vouchers of one menu; the find bar's Where uses G (the voucher with its object's name and period) and A (the user's right
+-- on the menu for the voucher's branch, read by a non-administrator's Except).
 CREATE PROCEDURE GA_spEntry_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
     SET @GA_sql = CONCAT('SELECT G.* FROM (SELECT e.MRowID, e.DocumentID, e.DocumentDate, DATE_FORMAT(e.DocumentDate, ''%Y/%m'') AS PeriodID, ',
@@ -126,9 +127,10 @@ BEGIN
         'e.OrglRate, e.IsCleared, e.iApp, e.iClosed, e.SysID, 0 AS iColor, e.CreatorID, e.CreatedDate, ',
         '(SELECT IFNULL(SUM(d.Debit), 0) FROM GA_tblEntryDetail d WHERE d.MRowID = e.MRowID AND d.SessionID = '''') AS BaseAmt ',
         'FROM GA_tblEntry e LEFT JOIN CL_tblObjectList o ON o.ObjectID = e.ObjectID WHERE e.TransID = ?) G ',
+        'LEFT JOIN (SELECT a.BranchID AS aBranchID, a.iSPC FROM AD_tblMenuAllow a WHERE a.UserID = ? AND a.MenuID = ?) A ON A.aBranchID = G.BranchID ',
         IFNULL(`Where`, ''), ' ORDER BY G.DocumentDate, G.DocumentID');
     PREPARE GA_stmt FROM @GA_sql;
-    EXECUTE GA_stmt USING TransID;
+    EXECUTE GA_stmt USING TransID, UserID, TransID;
     DEALLOCATE PREPARE GA_stmt;
 END //
 
