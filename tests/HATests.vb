@@ -196,10 +196,26 @@ Public Class HATests
         Assert.Equal(0L, CLng(Scalar("SELECT COUNT(*) FROM HA_tblPaymentDetail")))
     End Sub
 
-    ' HAP's Excel tool: the sheet's lines come in with the employee's name and the bank's.
+    ' HAP's Get: each employee's line comes with his account at the batch's bank.
+    <Fact>
+    Public Sub Payment_GetGivesEachLineItsAccount()
+        Staff()
+        Exec("INSERT INTO HR_tblEmpBank (RowID, EmpRowID, BankObjID, AcctNo, Date1) VALUES ('HAT1', 'HAT1', 'HATB', '0011', '2025-01-01')")
+        Dim screen = Session.Open("HAP")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "cmbBranchID", "CN01")
+        Session.Enter(screen, "cmbBankObjID", "HATB")
+        Tools(screen)
+        Session.Press(screen, "btnGet")
+        Dim lines = Session.Find(Of GridView)(screen, "dgvDetail")
+        Assert.Equal("0011", lines.GetRowCellValue(Enumerable.Range(0, lines.RowCount).Single(Function(i) CStr(lines.GetRowCellValue(i, "EmpID")) = "HAT1"), "BankNo"))
+    End Sub
+
+    ' HAP's Excel tool: the sheet's lines come in with the employee's name, the bank's and his account there.
     <Fact>
     Public Sub Payment_TakesItsLinesFromExcel()
         Staff()
+        Exec("INSERT INTO HR_tblEmpBank (RowID, EmpRowID, BankObjID, AcctNo, Date1) VALUES ('HAT2', 'HAT2', 'HATB', '0022', '2025-01-01')")
         Dim screen = Session.Open("HAP")
         Session.Press(screen, "btnAdd")
         Session.Enter(screen, "cmbBranchID", "CN01")
@@ -207,7 +223,7 @@ Public Class HATests
         Import(Workbook("HA_tmpPayment", {"EmpID", "PayAmt", "BankFee", "BankObjID", "Remark"}, {"HAT2", "6500000", "11000", "HATB", "Excel"}), Sub() Session.Press(screen, "btnExcel"))
         Dim lines = Session.Find(Of GridView)(screen, "dgvDetail")
         Assert.Equal(1, lines.RowCount)
-        Assert.Equal("Nhân viên 2 6500000 Ngân hàng thử", lines.GetRowCellValue(0, "EmpName") & " " & CDec(lines.GetRowCellValue(0, "PayAmt")).ToString("0") & " " & lines.GetRowCellValue(0, "BankObjName"))
+        Assert.Equal("Nhân viên 2 6500000 Ngân hàng thử 0022", lines.GetRowCellValue(0, "EmpName") & " " & CDec(lines.GetRowCellValue(0, "PayAmt")).ToString("0") & " " & lines.GetRowCellValue(0, "BankObjName") & " " & lines.GetRowCellValue(0, "BankNo"))
     End Sub
 
     ' HAP's employee picker: the employees picked in it become lines.

@@ -379,6 +379,18 @@ Public Class HRTests
         Assert.Equal({"CN01/THRDA/THR1", "CN02/THRDA/THR2"}, filed.Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
     End Sub
 
+    ' HRF: THR1, leaving on the period's 11th day, is given his meals for the ten days before it.
+    <Fact>
+    Public Sub FoodsCalc_GivesALeaverHisDaysBeforeHeLeft()
+        TwoBranches()
+        Exec("INSERT INTO HR_tblFoodsList (FoodsID, FoodsName, Price) VALUES ('THRF', 'Suất ăn HR', 25000)")
+        Exec("INSERT INTO HR_tblFoodsMap (FoodsID, JobTitleID) VALUES ('THRF', 'THRJ')")
+        Exec("INSERT INTO HR_tblEmpQuit (RowID, EmpRowID, iPause, Date1) SELECT 'THR1P', 'THR1', 0, p.Date1 + INTERVAL 10 DAY FROM AD_tblPeriodList p WHERE p.PeriodID = '" & JS_PeriodID & "'")
+        OnDialog(Of HR_frmFoodsCalc)(Sub(f) Session.Press(f, "btnPrint"), Sub() Welvotro.AP.AP_Menu.MenuMdi(New JS_MenuAllow With {.MenuID = "HRF"}))
+        Dim days = Rows("SELECT COUNT(*), DATEDIFF(MAX(d.WorkDate), MIN(d.WorkDate)) FROM HR_tblFoodsEmp d WHERE d.EmpRowID = 'THR1'").Rows(0)
+        Assert.Equal("10 9", days(0) & " " & days(1))
+    End Sub
+
     ' Each report's Print previews its template (ReportID the menu code) over the rows its procedure wrote: the employee's row that the
     ' report takes, dated from the report's date ({1} ten days before, {2} on it, {3} five days after, {4} thirty years before), shows in
     ' the preview (HR79's head count by job title, without the employee's code).

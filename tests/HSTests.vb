@@ -13,7 +13,7 @@ Public Class HSTests
     End Sub
 
     Private Shared Sub Leave()
-        For Each t In {"HR_tblEmpJob", "HR_tblEmpSalary", "HR_tblEmpList", "HS_tblSalary"}
+        For Each t In {"HR_tblEmpJob", "HR_tblEmpSalary", "HR_tblEmpBank", "HR_tblEmpList", "HS_tblSalary"}
             Exec("DELETE FROM " & t & " WHERE EmpRowID LIKE 'HST%'")
         Next
         Exec("DELETE FROM HT_tblItemDetail WHERE MRowID LIKE 'HST%'") : Exec("DELETE FROM HT_tblItem WHERE MRowID LIKE 'HST%'")
@@ -454,6 +454,19 @@ Public Class HSTests
         Dim pdf = IO.File.ReadAllText(IO.Directory.GetFiles(IO.Path.GetTempPath(), "*_HST1.pdf").Single())
         Assert.Contains("9500000", pdf.Replace(",", ""))
         Assert.DoesNotContain("HST2", pdf)
+    End Sub
+
+    ' HS94 then HS42: the pay slip's line carries the bank HST1 is paid through, which the list of payments shows.
+    <Fact>
+    Public Sub PaymentCalc_GivesEachLineTheEmployeesBank()
+        Results()
+        Exec("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, IsBank) VALUES ('HSTK', 'Ngân hàng thử', 1)")
+        Exec("INSERT INTO HR_tblEmpBank (RowID, EmpRowID, BankObjID, AcctNo, Date1) VALUES ('HST1', 'HST1', 'HSTK', '0011', '2025-01-01')")
+        Run(Of Welvotro.HS.HS_frmPayment_Calc)("HS94")
+        Dim screen = Session.Open("HS42")
+        Session.Press(screen, "btnGrid")
+        Dim grid = Session.Find(Of GridView)(screen, "dgbGrid")
+        Assert.Equal("Ngân hàng thử", grid.GetRowCellValue(Enumerable.Range(0, grid.RowCount).Single(Function(i) CStr(grid.GetRowCellValue(i, "EmpID")) = "HST1"), "ObjectName1"))
     End Sub
 
     ' The reports on the results and slips of the period: time pay (HS33), what was paid (HS37) and is owed (HS40), and the cost of

@@ -220,6 +220,21 @@ Public Class HTTests
         Assert.Equal("HTT8,HTTN", CStr(Scalar("SELECT GROUP_CONCAT(ShiftID ORDER BY ShiftID) FROM HT_tblShiftList WHERE ShiftID LIKE 'HTT%'")))
     End Sub
 
+    ' HT42 for a user who is not an administrator, with the right to run it in CN01: its filter on that right (A.IsRun) lists the branch's staff.
+    <Fact>
+    Public Sub ShiftDefault_ListsTheStaffForAUserWithTheRight()
+        Rows()
+        Session.UserAdd("THTN1", "pw", False)
+        Exec("REPLACE INTO AD_tblMenuAllow (UserID, BranchID, MenuID, IsRun) VALUES ('THTN1', 'CN01', 'HT42', 1)")
+        Assert.True(frmLogin.LogIn("THTN1", "pw"))
+        Try
+            Dim list = Session.Find(Of HT.HT_clsShiftDefault)(Session.Open("HT42"), "List")
+            Assert.Contains("HTT1", list.ListData.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("EmpID"))))
+        Finally
+            frmLogin.LogIn("ADMIN", "admin123")
+        End Try
+    End Sub
+
     ' Reads the sheets already put as z<OutputName>_<sheet> tables through the screen's find-bar Excel import (HT_frmImport on this period),
     ' answering the workbook dialog and any list of refused lines with OK.
     Private Shared Sub Import(screen As Form)

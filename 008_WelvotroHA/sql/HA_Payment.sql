@@ -87,11 +87,13 @@ BEGIN
     VALUES ('', IFNULL(SessionID, ''), IFNULL(EmpRowID, ''), IFNULL(PayAmt, 0), IFNULL(BankFee, 0), IFNULL(BankObjID, ''), IFNULL(Remark, ''));
 END //
 
--- The lines of the Excel sheet that AP_ImportExcel saved as z<OutputName>_HA_tmpPayment (EmpID, PayAmt, BankFee, BankObjID, Remark).
+-- The lines of the Excel sheet that AP_ImportExcel saved as z<OutputName>_HA_tmpPayment (EmpID, PayAmt, BankFee, BankObjID, Remark),
+-- each with the employee's account at its bank (the latest).
 CREATE PROCEDURE HA_spPaymentDetail_Imp(IN OutputName VARCHAR(100))
 BEGIN
     SET @HA_sql = CONCAT('SELECT IFNULL(e.EmpRowID, '''') AS EmpRowID, s.EmpID, IFNULL(e.EmpName, '''') AS EmpName, s.PayAmt, s.BankFee, s.BankObjID, ',
-                         'IFNULL(o.ObjectName1, '''') AS BankObjName, '''' AS BankNo, s.Remark FROM `',
+                         'IFNULL(o.ObjectName1, '''') AS BankObjName, IFNULL((SELECT b.AcctNo FROM HR_tblEmpBank b WHERE b.EmpRowID = e.EmpRowID ',
+                         'AND b.BankObjID = s.BankObjID ORDER BY b.Date1 DESC LIMIT 1), '''') AS BankNo, s.Remark FROM `',
                          REPLACE(CONCAT('z', IFNULL(OutputName, ''), '_HA_tmpPayment'), '`', '``'), '` s ',
                          'LEFT JOIN HR_tblEmpList e ON e.EmpID = s.EmpID LEFT JOIN CL_tblObjectList o ON o.ObjectID = s.BankObjID');
     PREPARE HA_stmt FROM @HA_sql;
@@ -99,7 +101,8 @@ BEGIN
     DEALLOCATE PREPARE HA_stmt;
 END //
 
--- A line for each employee of the branch who works in the period and has not quit before it starts; the amount is entered or set later.
+-- A line for each employee of the branch who works in the period and has not quit before it starts, with his account at the bank
+-- (the latest); the amount is entered or set later.
 CREATE PROCEDURE HA_spPaymentDetail_Get(IN BranchID VARCHAR(10), IN BankObjID VARCHAR(50), IN PeriodID VARCHAR(10))
 BEGIN
     DECLARE vDate1 DATE DEFAULT CURDATE();
@@ -107,7 +110,9 @@ BEGIN
     SELECT p.Date1, p.Date2 INTO vDate1, vDate2 FROM AD_tblPeriodList p WHERE p.PeriodID = PeriodID;
     CALL HR_spEmpList_OnDate(vDate2);
     SELECT e.EmpRowID, e.EmpID, e.EmpName, 0.00 AS PayAmt, 0.00 AS BankFee, IFNULL(BankObjID, '') AS BankObjID,
-           IFNULL(o.ObjectName1, '') AS BankObjName, '' AS BankNo, '' AS Remark
+           IFNULL(o.ObjectName1, '') AS BankObjName,
+           IFNULL((SELECT b.AcctNo FROM HR_tblEmpBank b WHERE b.EmpRowID = e.EmpRowID AND b.BankObjID = IFNULL(BankObjID, '') ORDER BY b.Date1 DESC LIMIT 1), '') AS BankNo,
+           '' AS Remark
       FROM HR_tmpEmp e
       LEFT JOIN CL_tblObjectList o ON o.ObjectID = IFNULL(BankObjID, '')
      WHERE e.BranchID3 = IFNULL(BranchID, '') AND IFNULL(e.EnterDate, vDate1) <= vDate2

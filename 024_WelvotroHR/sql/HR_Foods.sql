@@ -154,7 +154,8 @@ BEGIN
      ORDER BY e.EmpID, d.WorkDate, d.FoodsID;
 END //
 
--- The period's days times the meals of each working employee's job title (one of each a day), priced from the meal list.
+-- The period's days times the meals of each working employee's job title (one of each a day), priced from the meal list: from the
+-- day he entered, and for one who leaves up to the day before he left.
 CREATE PROCEDURE HR_spFoodsEmp_Get(IN BranchID VARCHAR(10), IN DepartID VARCHAR(50), IN PeriodID VARCHAR(10))
 BEGIN
     DECLARE d1 DATE; DECLARE d2 DATE;
@@ -166,7 +167,8 @@ BEGIN
       JOIN HR_tblFoodsList l ON l.FoodsID = m.FoodsID AND l.IsLocked = 0
       JOIN (SELECT DATE_ADD(d1, INTERVAL s.seq DAY) AS WorkDate FROM seq_0_to_366 s WHERE DATE_ADD(d1, INTERVAL s.seq DAY) <= d2) c
         ON c.WorkDate >= IFNULL(e.EnterDate, d1)
-     WHERE e.IsQuited = 0 AND (IFNULL(BranchID, '') = '' OR e.BranchID3 = BranchID) AND WM_fnIn('', 'ADD', e.DepartID3, DepartID)
+       AND NOT EXISTS (SELECT 1 FROM HR_tblEmpQuit q WHERE q.EmpRowID = e.EmpRowID AND q.iPause = 0 AND q.Date1 <= c.WorkDate)
+     WHERE (IFNULL(BranchID, '') = '' OR e.BranchID3 = BranchID) AND WM_fnIn('', 'ADD', e.DepartID3, DepartID)
      ORDER BY e.EmpID, c.WorkDate, l.FoodsID;
     DROP TEMPORARY TABLE IF EXISTS HR_tmpEmp;
 END //
@@ -179,7 +181,8 @@ BEGIN
 END //
 
 -- HRF: one document a department for the period (with the per-unit box ticked, one a unit and department), made anew from the job
--- titles' meals; the documents HRF made before for the departments (and branches) picked are replaced.
+-- titles' meals (an employee who leaves in the period up to the day before he left); the documents HRF made before for the
+-- departments (and branches) picked are replaced.
 CREATE PROCEDURE HR_spFoods_Calc(IN SessionID VARCHAR(20), IN PeriodID VARCHAR(10), IN DepartID VARCHAR(50), IN Date1 DATE, IN Date2 DATE,
     IN IsBranch BOOLEAN, IN MenuID VARCHAR(10), IN UserID VARCHAR(20))
 BEGIN
@@ -192,7 +195,8 @@ BEGIN
     INSERT INTO HR_tblFoods (MRowID, BranchID, DepartID, PeriodID, Memo1, TransID, CreatorID)
     SELECT LEFT(REPLACE(UUID(), '-', ''), 20), MIN(e.BranchID3), e.DepartID3, PeriodID, CONCAT('Suất ăn kỳ ', PeriodID), MenuID, IFNULL(UserID, '')
       FROM HR_tmpEmp e
-     WHERE e.IsQuited = 0 AND e.DepartID3 <> '' AND WM_fnIn(SessionID, 'ADD', e.DepartID3, DepartID)
+     WHERE NOT EXISTS (SELECT 1 FROM HR_tblEmpQuit q WHERE q.EmpRowID = e.EmpRowID AND q.iPause = 0 AND q.Date1 <= Date1)
+       AND e.DepartID3 <> '' AND WM_fnIn(SessionID, 'ADD', e.DepartID3, DepartID)
        AND CZ_fnBranch(SessionID, 'ADB', e.BranchID3)
      GROUP BY IF(IsBranch, e.BranchID3, ''), e.DepartID3;
     INSERT INTO HR_tblFoodsEmp (MRowID, EmpRowID, FoodsID, WorkDate, Quantity, Amount)
@@ -203,7 +207,8 @@ BEGIN
       JOIN HR_tblFoodsList l ON l.FoodsID = m.FoodsID AND l.IsLocked = 0
       JOIN (SELECT DATE_ADD(Date1, INTERVAL s.seq DAY) AS WorkDate FROM seq_0_to_366 s WHERE DATE_ADD(Date1, INTERVAL s.seq DAY) <= Date2) c
         ON c.WorkDate >= IFNULL(e.EnterDate, Date1)
-     WHERE e.IsQuited = 0 AND WM_fnIn(SessionID, 'ADD', e.DepartID3, DepartID) AND CZ_fnBranch(SessionID, 'ADB', e.BranchID3);
+       AND NOT EXISTS (SELECT 1 FROM HR_tblEmpQuit q WHERE q.EmpRowID = e.EmpRowID AND q.iPause = 0 AND q.Date1 <= c.WorkDate)
+     WHERE WM_fnIn(SessionID, 'ADD', e.DepartID3, DepartID) AND CZ_fnBranch(SessionID, 'ADB', e.BranchID3);
     DROP TEMPORARY TABLE IF EXISTS HR_tmpEmp;
 END //
 

@@ -172,7 +172,8 @@ END //
 -- replacing the lines that an earlier run wrote for them in the period (a slip left with none goes). The advance adds the kinds of pay
 -- ticked, earned up to AdvDate: the pay in hours (IsOS: HR's advance amount, else the basic salary's share of the days), outside hours
 -- (IsOA: overtime and night above 100 %), the extra hours at 100 % (IsOT) and the bonus pay (IsBSC: its share of the days), the hours'
--- pay from the time lines (HS_spHours) as the salary run pays them; all but HR's amount at AdvPer %, rounded to 10^AdvDec.
+-- pay from the time lines (HS_spHours) as the salary run pays them; all but HR's amount at AdvPer %, rounded to 10^AdvDec. Each line
+-- carries the bank the employee is paid through at the period's end (HS_fnEmpBank).
 CREATE PROCEDURE HS_spPayment_Calc(IN SessionID VARCHAR(20), IN DepartID VARCHAR(50), IN PeriodID VARCHAR(10), IN IsOS BOOLEAN, IN IsOA BOOLEAN,
     IN IsOT BOOLEAN, IN IsBSC BOOLEAN, IN AdvDate DATE, IN AdvPer DECIMAL(18,2), IN AdvDec INT, IN IsAdvance BOOLEAN, IN MenuID VARCHAR(10),
     IN UserID VARCHAR(20))
@@ -191,7 +192,7 @@ BEGIN
        AND NOT EXISTS (SELECT 1 FROM HS_tblPaymentDetail d WHERE d.MRowID = p.MRowID);
     DROP TEMPORARY TABLE IF EXISTS HS_tmpPay;
     CREATE TEMPORARY TABLE HS_tmpPay AS
-    SELECT e.BranchID3 AS BranchID, e.EmpRowID, IFNULL(s.WorkDayO, 0) AS WorkDay1, IFNULL(s.WorkDayB, 0) AS WorkDay2,
+    SELECT e.BranchID3 AS BranchID, e.EmpRowID, IFNULL(s.WorkDayO, 0) AS WorkDay1, IFNULL(s.WorkDayB, 0) AS WorkDay2, IFNULL(k.BankObjID, '') AS BankObjID,
            IF(IFNULL(IsAdvance, FALSE),
               IF(IsOS AND IFNULL(r.AdvanceAmt, 0) > 0, r.AdvanceAmt, 0)
               + ROUND((IF(IsOS AND IFNULL(r.AdvanceAmt, 0) <= 0, IFNULL(r.SalaryBasic, 0), 0) + IF(IsBSC, IFNULL(r.SalaryBonus, 0), 0))
@@ -206,6 +207,7 @@ BEGIN
                                                ORDER BY r2.Date1 DESC LIMIT 1)
       LEFT JOIN (SELECT h1.EmpRowID, SUM(h1.DayA1) AS DayA1, SUM(h1.DayT1 + h1.DayN1) AS DayTN FROM HS_tmpHours h1 GROUP BY h1.EmpRowID) h
         ON h.EmpRowID = e.EmpRowID
+      LEFT JOIN HR_tblEmpBank k ON k.RowID = HS_fnEmpBank(e.EmpRowID, vDate2)
      WHERE HR_fnEmpIn(SessionID, e.BranchID3, e.DepartID3, '', DepartID, '') AND IFNULL(e.EnterDate, vDate1) <= vDate2 AND e.BranchID3 <> ''
        AND NOT EXISTS (SELECT 1 FROM HR_tblEmpQuit q WHERE q.EmpRowID = e.EmpRowID AND q.iPause = 0 AND q.Date1 < vDate1);
     DROP TEMPORARY TABLE IF EXISTS HR_tmpEmp;
@@ -218,8 +220,8 @@ BEGIN
     SELECT b.MRowID, b.BranchID, '', PeriodID, IFNULL(IsAdvance, FALSE), IF(IsAdvance, N'Tạm ứng lương', N'Thanh toán lương'), CONCAT('Calc:', MenuID),
            IFNULL(UserID, '')
       FROM HS_tmpPayB b;
-    INSERT INTO HS_tblPaymentDetail (MRowID, SessionID, EmpRowID, WorkDay1, WorkDay2, Amount)
-    SELECT b.MRowID, '', t.EmpRowID, t.WorkDay1, t.WorkDay2, t.Amount FROM HS_tmpPay t JOIN HS_tmpPayB b ON b.BranchID = t.BranchID;
+    INSERT INTO HS_tblPaymentDetail (MRowID, SessionID, EmpRowID, WorkDay1, WorkDay2, Amount, BankObjID)
+    SELECT b.MRowID, '', t.EmpRowID, t.WorkDay1, t.WorkDay2, t.Amount, t.BankObjID FROM HS_tmpPay t JOIN HS_tmpPayB b ON b.BranchID = t.BranchID;
     DROP TEMPORARY TABLE IF EXISTS HS_tmpPay;
     DROP TEMPORARY TABLE IF EXISTS HS_tmpPayB;
 END //

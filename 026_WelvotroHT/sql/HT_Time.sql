@@ -238,16 +238,18 @@ BEGIN
     DROP TEMPORARY TABLE IF EXISTS HT_tmpOut;
 END //
 
--- Default shifts: every employee of the branch now, with the shift set for them.
+-- Default shifts: every employee of the branch now, with the shift set for them; the find bar's Where may name A, the user's right
+-- on the menu in the employee's branch.
 CREATE PROCEDURE HT_spShiftDefault_Find(IN UserID VARCHAR(20), IN MenuID VARCHAR(10), IN `Where` TEXT)
 BEGIN
     CALL HR_spEmpList_OnDate(CURDATE());
     SET @HT_sql = CONCAT('SELECT Q.* FROM (SELECT E.*, E.BranchID3 AS BranchID, E.DepartID3 AS DepartID, IFNULL(F.ShiftID, '''') AS ShiftID, ',
                          'IFNULL(S.ShiftName1, '''') AS ShiftName1, IFNULL(F.IsVip, 0) AS IsVip FROM HR_tmpEmp E ',
                          'LEFT JOIN HT_tblShiftDefault F ON F.EmpRowID = E.EmpRowID LEFT JOIN HT_tblShiftList S ON S.ShiftID = F.ShiftID) Q ',
-                         CL_fnWhere(`Where`), ' ORDER BY Q.EmpID');
+                         'LEFT JOIN (SELECT a.BranchID AS aBranchID, a.IsRun, a.iSPC FROM AD_tblMenuAllow a WHERE a.UserID = ? AND a.MenuID = ?) A ',
+                         'ON A.aBranchID = Q.BranchID ', CL_fnWhere(`Where`), ' ORDER BY Q.EmpID');
     PREPARE HT_stmt FROM @HT_sql;
-    EXECUTE HT_stmt;
+    EXECUTE HT_stmt USING UserID, MenuID;
     DEALLOCATE PREPARE HT_stmt;
     DROP TEMPORARY TABLE IF EXISTS HR_tmpEmp;
 END //

@@ -1,4 +1,5 @@
--- Start-up rows: the grid layouts of HT's day-column sheets (HTH), shift plans (HTW), overtime (HTO), the clock's screens (HT31, HT31M servers, HT35, HT36), the reports (HT62, HT68, HT72), HT91's check and the conversion ratios (HTCS, HTCI).
+-- Start-up rows: the grid layouts of HT's day-column sheets (HTH), shift plans (HTW), overtime (HTO), the clock's screens (HT31, HT31M servers, HT35, HT36), the reports (HT62, HT68, HT72), HT91's check, the conversion ratios (HTCS, HTCI)
+-- and annual leave: HT58's adjustments, HT59's job titles and their rules (HT59D).
 INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly) VALUES
 ('HTH', N'HT: Chấm công mẫu ngang', 1),
 ('HTHD', N'HT: Chấm công mẫu ngang - chi tiết', 0),
@@ -236,3 +237,25 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('HTCI', 'ItemName2', 'ItemName2', N'Tên hàng quy đổi', 200, 4, 0, '', 4, 0, 0, 1),
 ('HTCI', 'UMID', 'UMID', N'ĐVT', 70, 4, 6, '', 5, 0, 1, 1),
 ('HTCI', 'Ratio', 'Ratio', N'Hệ số', 80, 2, 0, 'n4', 6, 0, 1, 1);
+INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly) VALUES
+('HT58', N'HT: Điều chỉnh phép năm', 0), ('HT59', N'HT: Thiết lập phép năm', 1), ('HT59D', N'HT: Thiết lập phép năm - thâm niên', 0);
+INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex, IsFixed, IsAllowEdit, IsVisible) VALUES
+('HT58', 'RowID', 'RowID', N'RowID', 60, 1, 0, '', 1, 0, 0, 0),
+('HT58', 'EmpID', 'EmpID', N'Mã NV', 90, 4, 10, '', 2, 0, 1, 1),
+('HT58', 'EmpName', 'EmpName', N'Họ tên', 170, 4, 0, '', 3, 0, 0, 1),
+('HT58', 'YearID', 'YearID', N'Năm', 60, 1, 0, '', 4, 0, 1, 1),
+('HT58', 'DayAdj', 'DayAdj', N'Số ngày điều chỉnh', 110, 2, 0, 'n2', 5, 0, 1, 1),
+('HT58', 'Remark', 'Remark', N'Ghi chú', 200, 4, 0, '', 6, 0, 1, 1),
+('HT58', 'CreatorID', 'CreatorID', N'Người tạo', 90, 4, 0, '', 7, 0, 0, 1),
+('HT58', 'CreatedDate', 'CreatedDate', N'Ngày tạo', 90, 3, 0, '', 8, 0, 0, 1),
+('HT59', 'JobTitleID', 'JobTitleID', N'Mã chức danh', 100, 4, 0, '', 1, 0, 0, 1),
+('HT59', 'JobTitleName1', 'JobTitleName1', N'Tên chức danh', 200, 4, 0, '', 2, 0, 0, 1),
+('HT59', 'JobTitleName2', 'JobTitleName2', N'Tên tiếng Anh', 200, 4, 0, '', 3, 0, 0, 0),
+('HT59', 'IsLocked', 'IsLocked', N'Khóa', 60, 1, 5, '', 4, 0, 0, 0),
+('HT59', 'CreatorID', 'CreatorID', N'Người tạo', 90, 4, 0, '', 5, 0, 0, 0),
+('HT59', 'CreatedDate', 'CreatedDate', N'Ngày tạo', 90, 3, 0, '', 6, 0, 0, 0),
+('HT59D', 'RowID', 'RowID', N'RowID', 60, 1, 0, '', 1, 0, 0, 0),
+('HT59D', 'JobTitleID', 'JobTitleID', N'Mã chức danh', 100, 4, 0, '', 2, 0, 0, 0),
+('HT59D', 'Month1', 'Month1', N'Từ tháng', 90, 1, 0, '', 3, 0, 1, 1),
+('HT59D', 'Month2', 'Month2', N'Đến tháng', 90, 1, 0, '', 4, 0, 1, 1),
+('HT59D', 'DayOff', 'DayOff', N'Số ngày phép', 110, 2, 0, 'n2', 5, 0, 1, 1);
