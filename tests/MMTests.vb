@@ -1309,6 +1309,52 @@ Public Class MMTests
         Next
     End Sub
 
+    ' MO's progress: order T38O-31 of 20, of which MF receives 5, shows 25 % received, and on Sửa its branch and wrap stay shut.
+    <Fact>
+    Public Sub Order_ShowsWhatItsReceiptsTookAndLocksItsBranchOnEdit()
+        ReceiptOrder()
+        Try
+            EnterReceipt("T38 nhập tiến độ")
+            Dim screen = Session.Open("MO")
+            Dim list = Session.Find(Of GridView)(screen, "dgvList")
+            list.FocusedRowHandle = Enumerable.Range(0, list.RowCount).Single(Function(i) CStr(list.GetRowCellValue(i, "OrderID")) = "T38O-31")
+            Application.DoEvents()
+            Assert.Equal(25D, CDec(Session.Find(Of DevExpress.XtraEditors.ProgressBarControl)(screen, "prgProcPer").EditValue))
+            Session.Press(Session.Find(Of Control)(screen, "JS_ActionBar1"), "btnEdit")
+            Assert.False(Session.Find(Of Control)(screen, "cmbBranchID").Enabled OrElse Session.Find(Of Control)(screen, "chkIsWrap").Enabled)
+        Finally
+            ReceiptOrderClear()
+        End Try
+    End Sub
+
+    ' The dashboard's MO tile counts the user's open orders: one awaiting approval, none not yet due, one due today, one overdue; a
+    ' click on the count due today opens MO's list of just that order.
+    <Fact>
+    Public Sub Dashboard_MOTileCountsTheUsersOrdersAndItsClickListsThem()
+        Items()
+        Exec("REPLACE INTO MM_tblOrder (MRowID, OrderID, OrderDate, BranchID, TransID, iApp, CreatorID) VALUES ('T38D2', 'T38D-2', CURDATE(), '" & JS_BranchID & "', 'MO', 1, '" & JS_LoginID & "'), " &
+             "('T38D4', 'T38D-4', CURDATE(), '" & JS_BranchID & "', 'MO', 3, '" & JS_LoginID & "'), ('T38D5', 'T38D-5', CURDATE(), '" & JS_BranchID & "', 'MO', 3, '" & JS_LoginID & "')")
+        Exec("REPLACE INTO MM_tblOrderF (RowID, MRowID, FItemID, QtyUM1, DateTime2) VALUES ('T38DF4', 'T38D4', '" & Product & "', 5, CURDATE()), ('T38DF5', 'T38D5', '" & Product & "', 5, CURDATE() - INTERVAL 2 DAY)")
+        Try
+            For Each old In Application.OpenForms.OfType(Of frmMain).ToArray()
+                old.Dispose()
+            Next
+            Dim main As New frmMain
+            main.Show()
+            Application.DoEvents()
+            Dim board = Member(Session.Find(Of AD.AD_ucSch)(main.MdiChildren.OfType(Of AD.AD_frmDashboard).Single(), "UC1"), "AD_ucOrder1")
+            Dim tile = CType(Member(board, "DocMO"), DevExpress.XtraBars.Docking2010.Views.BaseDocument).Control
+            Assert.Equal({"1", "0", "1", "1"}, {"lblColor2", "lblColor3", "lblColor4", "lblColor5"}.Select(Function(n) Session.Find(Of Control)(tile, n).Text))
+            GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Session.Find(Of Control)(tile, "lblColor4"), {EventArgs.Empty})
+            Application.DoEvents()
+            Dim list = Session.Find(Of GridView)(main.MdiChildren.Single(Function(f) Not TypeOf f Is AD.AD_frmDashboard), "dgvList")
+            Assert.Equal({"T38D-4"}, Enumerable.Range(0, list.RowCount).Select(Function(i) CStr(list.GetRowCellValue(i, "OrderID"))))
+        Finally
+            Exec("DELETE FROM MM_tblOrderF WHERE MRowID IN ('T38D2', 'T38D4', 'T38D5')")
+            Exec("DELETE FROM MM_tblOrder WHERE MRowID IN ('T38D2', 'T38D4', 'T38D5')")
+        End Try
+    End Sub
+
     ' The documents' prints preview their lines (each template over the table its print procedure keeps): on OrderReceived's order
     ' (30 made, 12 received: 18 left), its receipt (12) and issue (50 out of the store), a return of 3, the move of 5, the request of 30,
     ' the plan of 10 and the product's norm (2.5 a unit with 10 % loss: 2.75; not yet approved, as MN lists those first), the screen's

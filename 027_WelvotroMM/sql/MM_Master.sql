@@ -86,12 +86,21 @@ CREATE TABLE MM_tblMasterPitem (
 
 DELIMITER //
 
--- The plans that Where selects (alias M = the plan; A = the user's right of menu TransID on its branch, read by the list's Except).
+-- How far a plan is ordered, in percent (0-100): its lines that orders (MO, OO) took (MM_tblOrderF.MPMRowID) over its lines.
+CREATE FUNCTION MM_fnMasterProgr(MRowID VARCHAR(20)) RETURNS DECIMAL(18,2)
+    READS SQL DATA
+BEGIN
+    RETURN IFNULL(LEAST(100, (SELECT SUM(f.QtyUM1) FROM MM_tblOrderF f WHERE f.MPMRowID = MRowID AND f.IsScrap = 0) * 100
+                             / NULLIF((SELECT SUM(r.QtyUM1) FROM MM_tblMasterR r WHERE r.MRowID = MRowID), 0)), 0);
+END //
+
+-- The plans that Where selects (alias M = the plan; A = the user's right of menu TransID on its branch, read by the list's Except);
+-- ProcPer how far each is ordered (MM_fnMasterProgr).
 CREATE PROCEDURE MM_spMaster_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
     SET @MM_user = IFNULL(UserID, ''), @MM_trans = IFNULL(TransID, '');
     SET @MM_sql = CONCAT('SELECT M.* FROM (SELECT m.MRowID, m.MasterID, m.MasterDate, DATE_FORMAT(m.MasterDate, ''%Y/%m'') AS PeriodID, ',
-        'm.Memo1, m.Memo2, m.BranchID, m.TransID, m.iApp, m.iClosed, m.iSource, 0 AS ProcPer, 0 AS iColor, ',
+        'm.Memo1, m.Memo2, m.BranchID, m.TransID, m.iApp, m.iClosed, m.iSource, MM_fnMasterProgr(m.MRowID) AS ProcPer, 0 AS iColor, ',
         '(SELECT IFNULL(GROUP_CONCAT(DISTINCT o.OrderID ORDER BY o.OrderID SEPARATOR '', ''), '''') FROM MM_tblMasterR r ',
         'JOIN SM_tblOrder o ON o.MRowID = r.SOMRowID WHERE r.MRowID = m.MRowID) AS SOList, ',
         '(SELECT IFNULL(SUM(r.QtyUM1), 0) FROM MM_tblMasterR r WHERE r.MRowID = m.MRowID) AS QtyUM1, m.CreatorID, m.CreatedDate ',

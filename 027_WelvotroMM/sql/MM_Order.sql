@@ -102,13 +102,41 @@ ALTER TABLE MM_tmpOrderM ADD SessionID VARCHAR(20) NOT NULL FIRST, DROP PRIMARY 
 
 DELIMITER //
 
+-- How far an order (MO, OO) is received, in percent (0-100): its products that receipts (MF, OF) took over its product lines.
+CREATE FUNCTION MM_fnOrderProgr(MRowID VARCHAR(20)) RETURNS DECIMAL(18,2)
+    READS SQL DATA
+BEGIN
+    RETURN IFNULL(LEAST(100, (SELECT SUM(p.QtyUM1) FROM MM_tblProductF p WHERE p.MOMRowID = MRowID AND p.IsScrap = 0) * 100
+                             / NULLIF((SELECT SUM(f.QtyUM1) FROM MM_tblOrderF f WHERE f.MRowID = MRowID AND f.IsScrap = 0), 0)), 0);
+END //
+
+-- An order's state as the list colours it and the dashboard's tiles count it (MM_spOrder_DBA), as SO's: 9 closed, 2 awaiting
+-- approval (iApp below 3), and of the approved by its deadline (the latest of its products' DateTime2) 3 not yet due, 4 due today,
+-- 5 overdue; 0 approved with no deadline.
+CREATE FUNCTION MM_fnOrderColor(MRowID VARCHAR(20)) RETURNS TINYINT
+    READS SQL DATA
+BEGIN
+    DECLARE vDue DATE;
+    DECLARE vApp TINYINT;
+    DECLARE vClosed TINYINT;
+    SELECT o.iApp, o.iClosed, (SELECT DATE(MAX(f.DateTime2)) FROM MM_tblOrderF f WHERE f.MRowID = o.MRowID AND f.IsScrap = 0)
+      INTO vApp, vClosed, vDue FROM MM_tblOrder o WHERE o.MRowID = MRowID;
+    RETURN CASE WHEN vClosed <> 0 THEN 9 WHEN vApp < 3 THEN 2 WHEN vDue > CURDATE() THEN 3 WHEN vDue = CURDATE() THEN 4
+                WHEN vDue < CURDATE() THEN 5 ELSE 0 END;
+END //
+
 -- The orders of TransID (every order for a caller that is not itself an order, MO or OO) that Where selects (alias M = the order; A = the user's right on its branch, read by the list's Except);
--- number and date also as DocumentID/DocumentDate, which IM's pickers read.
+-- number and date also as DocumentID/DocumentDate, which IM's pickers read; ProcPer and ProgrMF how far it is received
+-- (MM_fnOrderProgr), ProgrMM how far its materials are issued (IM's lines out to it, less those back in, over its material lines).
 CREATE PROCEDURE MM_spOrder_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
     SET @MM_user = IFNULL(UserID, ''), @MM_trans = IFNULL(TransID, '');
     SET @MM_sql = CONCAT('SELECT M.* FROM (SELECT o.*, DATE_FORMAT(o.OrderDate, ''%Y/%m'') AS PeriodID, o.OrderID AS DocumentID, o.OrderDate AS DocumentDate, ',
-        'IFNULL(c.ObjectName1, '''') AS ObjectName1, 0 AS ProcPer, 0 AS iColor, 0 AS ProgrMF, 0 AS ProgrMM, ',
+        'IFNULL(c.ObjectName1, '''') AS ObjectName1, MM_fnOrderProgr(o.MRowID) AS ProcPer, MM_fnOrderColor(o.MRowID) AS iColor, ',
+        'MM_fnOrderProgr(o.MRowID) AS ProgrMF, CAST(IFNULL(LEAST(100, GREATEST(0, (SELECT SUM(IF(i.IsInput OR e.SysID = ''MOC'', -i.QtyUM1, i.QtyUM1)) ',
+        'FROM IM_tblEntryItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID WHERE i.MOMRowID = o.MRowID ',
+        'AND NOT (i.IsInput AND EXISTS (SELECT 1 FROM MM_tblOrderF p WHERE p.MRowID = i.MOMRowID AND p.FItemID = i.ItemID))) * 100 ',
+        '/ NULLIF((SELECT SUM(m.QtyUM1) FROM MM_tblOrderM m WHERE m.MRowID = o.MRowID), 0))), 0) AS DECIMAL(18,2)) AS ProgrMM, ',
         '(SELECT IFNULL(SUM(f.QtyUM1), 0) FROM MM_tblOrderF f WHERE f.MRowID = o.MRowID AND f.IsScrap = 0) AS QtyUM1 ',
         'FROM MM_tblOrder o LEFT JOIN CL_tblObjectList c ON c.ObjectID = o.ObjectID ',
         'WHERE (o.TransID = ? OR ? NOT IN (''MO'', ''OO''))) M ',

@@ -61,12 +61,22 @@ ALTER TABLE MM_tmpRequireItem DROP PRIMARY KEY, ADD SessionID VARCHAR(20) NOT NU
 
 DELIMITER //
 
--- The requirements that Where selects (alias M; A = the user's right of menu TransID on its branch); the lists name the kind (MR, OR) in their Except.
+-- How far a requirement (MR, OR) is ordered, in percent (0-100): its products that orders (MO, OO) took (MM_tblOrderF.MRMRowID)
+-- over its lines.
+CREATE FUNCTION MM_fnRequireProgr(MRowID VARCHAR(20)) RETURNS DECIMAL(18,2)
+    READS SQL DATA
+BEGIN
+    RETURN IFNULL(LEAST(100, (SELECT SUM(f.QtyUM1) FROM MM_tblOrderF f WHERE f.MRMRowID = MRowID AND f.IsScrap = 0) * 100
+                             / NULLIF((SELECT SUM(i.QtyUM1) FROM MM_tblRequireItem i WHERE i.MRowID = MRowID), 0)), 0);
+END //
+
+-- The requirements that Where selects (alias M; A = the user's right of menu TransID on its branch); the lists name the kind (MR, OR) in their Except;
+-- ProcPer (MR) and ProgrMR (OR) how far each is ordered (MM_fnRequireProgr).
 CREATE PROCEDURE MM_spRequire_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
     SET @MM_sql = CONCAT('SELECT M.* FROM (SELECT r.MRowID, r.RequireID, r.RequireDate, r.Memo1, r.Memo2, r.StageID, r.ObjectID, ',
         'IFNULL(o.ObjectName1, '''') AS ObjectName1, r.BranchID, r.TransID, r.DevShipper, r.DevReceiver, r.DevDriver, r.DevAddr, ',
-        'r.DevTel, r.DevMobile, r.IsWrap, r.iApp, r.iClosed, r.iColor, r.iSource, 0 AS ProcPer, 0 AS ProgrMR, ',
+        'r.DevTel, r.DevMobile, r.IsWrap, r.iApp, r.iClosed, r.iColor, r.iSource, MM_fnRequireProgr(r.MRowID) AS ProcPer, MM_fnRequireProgr(r.MRowID) AS ProgrMR, ',
         'DATE_FORMAT(r.RequireDate, ''%Y/%m'') AS PeriodID, r.CreatorID, r.CreatedDate ',
         'FROM MM_tblRequire r LEFT JOIN CL_tblObjectList o ON o.ObjectID = r.ObjectID) M ',
         'LEFT JOIN (SELECT a.BranchID AS aBranchID, a.iSPC FROM AD_tblMenuAllow a WHERE a.UserID = ? AND a.MenuID = ?) A ON A.aBranchID = M.BranchID ',

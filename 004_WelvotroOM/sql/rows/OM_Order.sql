@@ -1,11 +1,12 @@
 -- The outsourcing order (OM_frmOrder, OO; MM_tblOrder in 027_WelvotroMM/sql/MM_Order.sql): its entry-map row, find bar, list OO and
 -- banded lines OOF (products), OOS (scrap) and OOM (materials) on MM_spOrderF_Load/MM_spOrderM_Load's columns (6 combo, 7 button,
 -- 10 search where the screen loads a list).
-INSERT INTO AP_tblEntryMap (TransID, TblName, IDName, DateName) VALUES ('OO', 'MM_tblOrder', 'OrderID', 'OrderDate');
+INSERT INTO AP_tblEntryMap (TransID, TblName, IDName, DateName, ProgrFn) VALUES ('OO', 'MM_tblOrder', 'OrderID', 'OrderDate', 'MM_fnOrderProgr');
 INSERT INTO AP_tblFindBar (FindID, DataFind, DataField, DataType, DataCaption1, DataCaption2, DataFunc, iRow) VALUES
 ('OO', 'PeriodID', 'PeriodID', 4, N'Kỳ', 'Period', 'Like', 1), ('OO', 'OrderID', 'OrderID', 4, N'Số đơn hàng', 'Number', 'Like', 2),
 ('OO', 'OrderDate', 'OrderDate', 3, N'Ngày', 'Date', '=', 3), ('OO', 'ObjectID', 'ObjectID', 4, N'Nhà gia công', 'Vendor', 'Like', 4),
-('OO', 'iClosed', 'iClosed', 1, N'Đã đóng', 'Closed', '=', 5);
+('OO', 'iClosed', 'iClosed', 1, N'Đã đóng', 'Closed', '=', 5),
+('OO', 'iColor', 'iColor', 1, N'Tình trạng (2 chờ duyệt, 3 chưa đến hạn, 4 đến hạn, 5 quá hạn)', 'State (2 awaiting approval, 3 not due, 4 due today, 5 overdue)', '=', 6);
 INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly, IsCount, IsFilterRow, IsGroupPanel, IsShowFooter) VALUES
 ('OO', N'Đơn đặt hàng gia công', 1, 1, 1, 0, 1), ('OOF', N'Đơn đặt hàng gia công: sản phẩm', 0, 0, 0, 0, 1),
 ('OOS', N'Đơn đặt hàng gia công: phế phẩm', 0, 0, 0, 0, 1), ('OOM', N'Đơn đặt hàng gia công: nguyên liệu', 0, 0, 0, 0, 1);

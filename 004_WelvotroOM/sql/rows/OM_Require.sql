@@ -1,6 +1,6 @@
 -- The outsourcing requirement (OM_frmRequire, OR; MM_tblRequire in 027_WelvotroMM/sql/MM_Require.sql): its entry-map row, find bar,
 -- list OR and banded lines ORI (MM_spRequireItem_Load's columns; 6 combo, 7 button, 10 search where the screen loads a list).
-INSERT INTO AP_tblEntryMap (TransID, TblName, IDName, DateName) VALUES ('OR', 'MM_tblRequire', 'RequireID', 'RequireDate');
+INSERT INTO AP_tblEntryMap (TransID, TblName, IDName, DateName, ProgrFn) VALUES ('OR', 'MM_tblRequire', 'RequireID', 'RequireDate', 'MM_fnRequireProgr');
 INSERT INTO AP_tblFindBar (FindID, DataFind, DataField, DataType, DataCaption1, DataCaption2, DataFunc, iRow) VALUES
 ('OR', 'PeriodID', 'PeriodID', 4, N'Kỳ', 'Period', 'Like', 1), ('OR', 'RequireID', 'RequireID', 4, N'Số chứng từ', 'Number', 'Like', 2),
 ('OR', 'RequireDate', 'RequireDate', 3, N'Ngày', 'Date', '=', 3), ('OR', 'ObjectID', 'ObjectID', 4, N'Nhà gia công', 'Vendor', 'Like', 4),

@@ -1,11 +1,13 @@
--- MM's documents in the entry map (entry panel, numbering, closing), the production orders, plans, requests and materials (CLIM) as
--- the pickers list them, and the grid layouts and find bars of the plan (MP), order (MO) and material clearing (MOC) screens and of
--- the AP dialogs they open.
+-- MM's documents in the entry map (entry panel, numbering, closing; MP, MO and MR with their progress function), the production
+-- orders, plans, requests and materials (CLIM) as the pickers list them, and the grid layouts and find bars of the plan (MP), order
+-- (MO) and material clearing (MOC) screens and of the AP dialogs they open.
 INSERT INTO AP_tblEntryMap (TransID, TblName, IDName, DateName) VALUES ('MP', 'MM_tblMaster', 'MasterID', 'MasterDate'),
 ('MO', 'MM_tblOrder', 'OrderID', 'OrderDate'), ('MR', 'MM_tblRequire', 'RequireID', 'RequireDate'),
 ('ME', 'GA_tblEntry', 'DocumentID', 'DocumentDate'), ('MI', 'GA_tblEntry', 'DocumentID', 'DocumentDate'),
 ('MF', 'GA_tblEntry', 'DocumentID', 'DocumentDate'), ('MM', 'MM_tblMove', 'DocumentID', 'DocumentDate'),
 ('MW', 'MM_tblStatistic', 'DocumentID', 'DocumentDate');
+UPDATE AP_tblEntryMap m SET m.ProgrFn = CASE m.TransID WHEN 'MP' THEN 'MM_fnMasterProgr' WHEN 'MO' THEN 'MM_fnOrderProgr' ELSE 'MM_fnRequireProgr' END
+ WHERE m.TransID IN ('MP', 'MO', 'MR');
 INSERT INTO CL_tblIDMap (CLID, TblName, KeyName, NameCol) VALUES ('MO', 'MM_vwOrderMO', 'OrderID', 'Memo1'),
 ('MP', 'MM_tblMaster', 'MasterID', 'Memo1'), ('MR', 'MM_tblRequire', 'RequireID', 'Memo1'), ('CLIM', 'CL_tblItemList', 'ItemID', 'ItemName1');
 INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly, IsCount, IsFilterRow, IsGroupPanel, IsShowFooter) VALUES
@@ -92,6 +94,7 @@ INSERT INTO AP_tblFindBar (FindID, DataFind, DataField, DataType, DataCaption1, 
 ('MP', 'MasterDate', 'MasterDate', 3, N'Ngày', 'Date', '=', 3), ('MP', 'iClosed', 'iClosed', 1, N'Đóng', 'Closed', '=', 4),
 ('MO', 'PeriodID', 'PeriodID', 4, N'Kỳ', 'Period', 'Like', 1), ('MO', 'OrderID', 'OrderID', 4, N'Số lệnh', 'Number', 'Like', 2),
 ('MO', 'OrderDate', 'OrderDate', 3, N'Ngày', 'Date', '=', 3), ('MO', 'iClosed', 'iClosed', 1, N'Đóng', 'Closed', '=', 4),
+('MO', 'iColor', 'iColor', 1, N'Tình trạng (2 chờ duyệt, 3 chưa đến hạn, 4 đến hạn, 5 quá hạn)', 'State (2 awaiting approval, 3 not due, 4 due today, 5 overdue)', '=', 5),
 ('CZMO', 'OrderID', 'OrderID', 4, N'Số lệnh', 'Number', 'Like', 1), ('CZMO', 'OrderDate', 'OrderDate', 3, N'Ngày', 'Date', '=', 2),
 ('MN', 'FItemID', 'ItemID', 4, N'Thành phẩm', 'Product', 'Like', 1), ('MN', 'FColorID', 'FColorID', 4, N'Màu TP', 'Colour', 'Like', 2),
 ('MN', 'FSizeID', 'FSizeID', 4, N'Cỡ TP', 'Size', 'Like', 3), ('MN', 'VerID', 'VerID', 4, N'Phiên bản', 'Version', 'Like', 4),
