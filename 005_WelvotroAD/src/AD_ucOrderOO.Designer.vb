@@ -48,7 +48,7 @@ Partial Class AD_ucOrderOO
         Me.lblColor5.Name = "lblColor4"
         Me.lblColor5.Size = New System.Drawing.Size(98, 30)
         Me.lblColor5.TabIndex = 15
-        Me.lblColor5.Tag = "4"
+        Me.lblColor5.Tag = "5"
         Me.lblColor5.Text = "{1}"
         '
         'LabelControl3
@@ -77,7 +77,7 @@ Partial Class AD_ucOrderOO
         Me.lblColor4.Name = "lblColor3"
         Me.lblColor4.Size = New System.Drawing.Size(98, 29)
         Me.lblColor4.TabIndex = 13
-        Me.lblColor4.Tag = "3"
+        Me.lblColor4.Tag = "4"
         Me.lblColor4.Text = "{1}"
         '
         'LabelControl4
@@ -106,7 +106,7 @@ Partial Class AD_ucOrderOO
         Me.lblColor3.Name = "lblColor2"
         Me.lblColor3.Size = New System.Drawing.Size(98, 29)
         Me.lblColor3.TabIndex = 11
-        Me.lblColor3.Tag = "2"
+        Me.lblColor3.Tag = "3"
         Me.lblColor3.Text = "{1}"
         '
         'LabelControl2
@@ -135,7 +135,7 @@ Partial Class AD_ucOrderOO
         Me.lblColor2.Name = "lblColor1"
         Me.lblColor2.Size = New System.Drawing.Size(98, 29)
         Me.lblColor2.TabIndex = 9
-        Me.lblColor2.Tag = "1"
+        Me.lblColor2.Tag = "2"
         Me.lblColor2.Text = "{1}"
         '
         'LabelControl1

@@ -51,8 +51,8 @@ Public Class AD_ucOrderOO
             .MenuName = ""
             .ParaFR.EntryID = "iColor"
             .ParaFR.OptionText = "="
-            ' Tag is set in the designer, "1" on lblColor2 through "4" on lblColor5, so the filter
-            ' value is one less than the label's number.
+            ' Tag is set in the designer, "2" on lblColor2 through "5" on lblColor5, so the click
+            ' lists the orders of the iColor that the label counts.
             .ParaFR.iReport = CInt(sender.Tag)
         End With
         AP_Menu.MenuMdi(MN)
