@@ -40,6 +40,9 @@ Public Class IMTests
                  "SELECT MRowID FROM IM_tblMasterItem WHERE ItemID = '" & Item & "' UNION SELECT MRowID FROM IM_tblEvaluteItem WHERE ItemID = '" & Item & "')")
         Next
         Exec("DELETE FROM SM_tblOrder WHERE MRowID = 'T9MSO'") : Exec("DELETE FROM PM_tblOrder WHERE MRowID = 'T9MPO'")
+        For Each t In {"MM_tblOrderF", "MM_tblOrderM", "MM_tblOrder"}
+            Exec("DELETE FROM " & t & " WHERE MRowID IN ('T9MMO', 'T9MMC')")
+        Next
         Exec("DELETE FROM IM_tblEntryItem WHERE ItemID = '" & Item2 & "'")
         For Each t In {"IM_tblEntryItem", "IM_tblMoveItem", "IM_tblRequireItem", "IM_tblRecordItem", "SM_tblOrderItem", "PM_tblOrderItem", "IM_tblSafetyStockItem", "IM_tblMasterItem", "IM_tblEvaluteItem"}
             Exec("DELETE FROM " & t & " WHERE ItemID = '" & Item & "'")
@@ -163,10 +166,8 @@ Public Class IMTests
         Next
     End Sub
 
-    <Fact>
-    Public Sub Transfer_EnteredOnItsScreen_TakesTheStockOutOfOneStoreIntoTheOtherAndComesBackOnReopen()
-        Clear()
-        Stock("II", S1, 10D, 1000D, Today)
+    ' Opens IT, adds a transfer and types one line of 4 of the item from S1 to S2, as the user does.
+    Private Shared Function TransferTyped() As Form
         Dim screen = Session.Open("IT")
         Session.Press(screen, "btnAdd")
         Session.Enter(screen, "slkIEmodeID", "T9MIT")
@@ -180,6 +181,14 @@ Public Class IMTests
         lines.SetRowCellValue(0, "StoreID2", S2)
         lines.SetRowCellValue(0, "IvmAcctID", Acct)
         lines.SetRowCellValue(0, "QtyUM1", 4D)
+        Return screen
+    End Function
+
+    <Fact>
+    Public Sub Transfer_EnteredOnItsScreen_TakesTheStockOutOfOneStoreIntoTheOtherAndComesBackOnReopen()
+        Clear()
+        Stock("II", S1, 10D, 1000D, Today)
+        Dim screen = TransferTyped()
         Using Session.Answer(DialogResult.Cancel)
             Session.Press(screen, "btnSave")
         End Using
@@ -187,6 +196,31 @@ Public Class IMTests
         Assert.Equal({6D, 4D}, {Bal(S1), Bal(S2)})
         Dim list = Session.Find(Of GridView)(Session.Open("IT"), "dgvList")
         Assert.Contains("Chuyển kho thử", Enumerable.Range(0, list.RowCount).Select(Function(i) CStr(list.GetRowCellValue(i, "Memo1"))))
+    End Sub
+
+    ' IT's stock button lists the transfer's line in both its stores with their stock, typed (staged lines) and then saved.
+    <Fact>
+    Public Sub Transfer_StockButton_ListsItsLineInBothStoresBeforeAndAfterTheSave()
+        Clear()
+        Stock("II", S1, 10D, 1000D, Today)
+        Dim screen = TransferTyped()
+        Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabDetail")
+        Dim shown As Action(Of Decimal, Decimal) =
+            Sub(stock1, stock2)
+                OnDialog(Of AP.AP_frmItemInstant)(Sub(f)
+                                                      Dim grid = Session.Find(Of GridView)(f, "dgvInst")
+                                                      Assert.Equal({Item & " " & S1 & " 4 " & stock1, Item & " " & S2 & " 4 " & stock2}, Enumerable.Range(0, grid.RowCount).Select(Function(i) grid.GetRowCellValue(i, "ItemID") & " " & grid.GetRowCellValue(i, "StoreID") & " " & CDec(grid.GetRowCellValue(i, "QtyDoc1")).ToString("0.##") & " " & CDec(grid.GetRowCellValue(i, "QtyUM1")).ToString("0.##")))
+                                                      Assert.Equal(2, Session.Find(Of GridView)(f, "dgvVirtual").RowCount)
+                                                  End Sub, Sub()
+                                                               tabs.GetType().GetMethod("RaiseHeaderButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(tabs, {tabs.CustomHeaderButtons(0)})
+                                                               Session.Press(screen, "btnItemBal")
+                                                           End Sub)
+            End Sub
+        shown(10D, 0D)
+        Using Session.Answer(DialogResult.Cancel)
+            Session.Press(screen, "btnSave")
+        End Using
+        shown(6D, 4D)
     End Sub
 
     <Fact>
@@ -888,6 +922,38 @@ Public Class IMTests
         Assert.Equal("T9MMO", Session.Find(Of Control)(screen, "txtMOID").Text)
         Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
         Assert.Equal({Item & " 7 T9MMO"}, Enumerable.Range(0, lines.RowCount).Select(Function(i) lines.GetRowCellValue(i, "ItemID") & " " & CDec(lines.GetRowCellValue(i, "QtyUM1")).ToString("0.##") & " " & CStr(lines.GetDataRow(i)("MOMRowID"))))
+    End Sub
+
+    ' IS's production-order dialog (the order box's first button, "Dự trù theo" MO) lists the object's open order, its product and,
+    ' for the share of it ticked, the product's materials; the material ticked comes in as IS's line of the order.
+    <Fact>
+    Public Sub ProductionOrderDialog_OfAnIssueRequisition_BringsInTheMaterialsForTheShareOfTheProductPicked()
+        Clear()
+        Exec("INSERT INTO MM_tblOrder (MRowID, OrderID, OrderDate, ObjectID, BranchID, TransID) VALUES ('T9MMC', 'T9MMC', CURDATE(), 'T9MO', '" & JS_BranchID & "', 'MO')")
+        Exec("INSERT INTO MM_tblOrderF (RowID, MRowID, FItemID, QtyUM1) VALUES ('T9MMCF', 'T9MMC', '" & Item2 & "', 10)")
+        Exec("INSERT INTO MM_tblOrderM (RowID, MRowID, MItemID, QtyUM1, ViewF3ID) VALUES ('T9MMCM', 'T9MMC', '" & Item & "', 20, '" & Item2 & "||')")
+        Dim screen = Session.Open("IS")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "slkObjectID", "T9MO")
+        Session.Enter(screen, "slkAssignTo", JS_LoginID)
+        Session.Enter(screen, "cmbTransRQ", "MO")
+        Session.Enter(screen, "slkTransIV", "ME")
+        Dim box = Session.Find(Of DevExpress.XtraEditors.ButtonEdit)(screen, "txtMOID")
+        OnDialog(Of IM_frmRequireCMO)(Sub(f)
+                                          Dim orders = Session.Find(Of GridView)(f, "dgvList")
+                                          Assert.Equal({"T9MMC"}, Enumerable.Range(0, orders.RowCount).Select(Function(i) CStr(orders.GetRowCellValue(i, "DocumentID"))))
+                                          orders.SelectRow(0)
+                                          Session.Press(f, "btnGrid")
+                                          Dim products = Session.Find(Of JS_GridBand)(f, "dgbProduct")
+                                          products.CheckSelection.SelectRow(0, True)
+                                          products.SetRowCellValue(0, "QtyUM1", 5D)
+                                          Session.Press(f, "btnGrid")
+                                          Session.Find(Of JS_GridBand)(f, "dgbMaterial").CheckSelection.SelectRow(0, True)
+                                          Session.Press(f, "btnPivot")
+                                      End Sub, Sub() box.PerformClick(box.Properties.Buttons(0)))
+        Assert.Equal("T9MMC", box.Text)
+        Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
+        Assert.Equal({Item & " 10 T9MMC"}, Enumerable.Range(0, lines.RowCount).Select(Function(i) lines.GetRowCellValue(i, "ItemID") & " " & CDec(lines.GetRowCellValue(i, "QtyUM1")).ToString("0.##") & " " & CStr(lines.GetDataRow(i)("MOMRowID"))))
     End Sub
 
     ' II typed on its screen: each line gets its second unit's quantity, and the empty line the grid keeps after them is not saved.

@@ -5,8 +5,9 @@
 DELIMITER //
 
 -- The lines of the document that SessionID names: staged under it, or saved under it as MRowID (IM's documents, purchase requests),
--- summed by item, colour, size and store, in temporary table IM_ttDoc.
-CREATE PROCEDURE IM_spViewInstant_Doc(IN SessionID VARCHAR(20))
+-- summed by item, colour, size and store, in temporary table IM_ttDoc. A transfer's staged lines (IM_tmpMoveItem) count in the
+-- stores its save posts them to (IM_spMove_Post for TransID): out of StoreID1, into StoreID2.
+CREATE PROCEDURE IM_spViewInstant_Doc(IN SessionID VARCHAR(20), IN TransID VARCHAR(10))
 BEGIN
     DROP TEMPORARY TABLE IF EXISTS IM_ttDoc;
     CREATE TEMPORARY TABLE IM_ttDoc AS
@@ -17,7 +18,13 @@ BEGIN
             UNION ALL
             SELECT r.ItemID, r.ColorID, r.SizeID, r.StoreID, r.QtyUM1, r.QtyUM2, r.QtyUM3 FROM PM_tmpRequestItem r WHERE r.SessionID = SessionID AND r.IsDel = 0
             UNION ALL
-            SELECT q.ItemID, q.ColorID, q.SizeID, q.StoreID, q.QtyUM1, q.QtyUM2, q.QtyUM3 FROM PM_tblRequestItem q WHERE q.MRowID = SessionID) x
+            SELECT q.ItemID, q.ColorID, q.SizeID, q.StoreID, q.QtyUM1, q.QtyUM2, q.QtyUM3 FROM PM_tblRequestItem q WHERE q.MRowID = SessionID
+            UNION ALL
+            SELECT m.ItemID, m.ColorID, m.SizeID, IF(d.IsInput AND (m.StoreID2 <> '' OR TransID NOT IN ('MI', 'OI')), m.StoreID2, m.StoreID1),
+                   m.QtyUM1, m.QtyUM2, m.QtyUM3
+              FROM IM_tmpMoveItem m JOIN (SELECT 0 AS IsInput UNION ALL SELECT 1) d
+                ON (d.IsInput = 0 AND IFNULL(TransID, '') IN ('IT', 'IX', 'ME', 'OE')) OR (d.IsInput = 1 AND IFNULL(TransID, '') IN ('IT', 'IN', 'MI', 'OI'))
+             WHERE m.SessionID = SessionID AND m.IsDel = 0) x
      WHERE x.ItemID <> ''
      GROUP BY x.ItemID, x.ColorID, x.SizeID, x.StoreID;
 END //
@@ -25,7 +32,7 @@ END //
 -- The document's items with their stock now (QtyUM1..3; every store when the line names none) and the document's quantities.
 CREATE PROCEDURE IM_spViewInstant_Load(IN SessionID VARCHAR(20), IN TransID VARCHAR(10))
 BEGIN
-    CALL IM_spViewInstant_Doc(SessionID);
+    CALL IM_spViewInstant_Doc(SessionID, TransID);
     SELECT d.ItemID, IFNULL(c.ItemName1, '') AS ItemName1, d.ColorID, d.SizeID, d.StoreID, IFNULL(c.UMID1, '') AS UMID1,
            IFNULL(c.UMID2, '') AS UMID2, IFNULL(c.UMID3, '') AS UMID3, d.QtyDoc1, d.QtyDoc2, d.QtyDoc3,
            IM_fnQtyBal(d.ItemID, d.ColorID, d.SizeID, d.StoreID, '', 1) AS QtyUM1, IM_fnQtyBal(d.ItemID, d.ColorID, d.SizeID, d.StoreID, '', 2) AS QtyUM2,
@@ -39,7 +46,7 @@ END //
 -- (every store when the line names none). Production (QtyMF, QtyMM) is not counted, and QtyVirt is the stock plus QtyPO less QtySO.
 CREATE PROCEDURE IM_spViewVirtual_Load(IN SessionID VARCHAR(20), IN TransID VARCHAR(10), IN IsPO BOOLEAN, IN IsSO BOOLEAN, IN IsMF BOOLEAN, IN IsMM BOOLEAN)
 BEGIN
-    CALL IM_spViewInstant_Doc(SessionID);
+    CALL IM_spViewInstant_Doc(SessionID, TransID);
     SELECT v.*, v.QtyBal + v.QtyPO - v.QtySO + v.QtyMF - v.QtyMM AS QtyVirt
       FROM (SELECT d.ItemID, IFNULL(c.ItemName1, '') AS ItemName1, d.ColorID, d.SizeID, d.StoreID, IFNULL(c.UMID1, '') AS UMID1,
                    IM_fnQtyBal(d.ItemID, d.ColorID, d.SizeID, d.StoreID, '', 1) AS QtyBal,

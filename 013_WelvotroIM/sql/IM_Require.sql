@@ -270,8 +270,22 @@ BEGIN CALL IM_spRequireItem_GMO(SessionID, 'MF', IsLoad); END //
 -- An outsourcing order's products, returned to its processor (OT, as OM's return takes them).
 CREATE PROCEDURE IM_spRequireItem_SOT(IN SessionID VARCHAR(20), IN TransID VARCHAR(10), IN IsLoad BOOLEAN)
 BEGIN CALL IM_spRequireItem_GMO(SessionID, 'MF', IsLoad); END //
+-- The materials picked in IS/IR's issue by products (IM_frmRequireCMO: CZ_tblItemList under SessionID, ViewI3ID the material as
+-- item|colour|size, ViewF3ID its product, MOMRowID its order) as new lines, in the item's store.
 CREATE PROCEDURE IM_spRequireItem_CMO(IN TransID VARCHAR(10), IN SessionID VARCHAR(20))
-BEGIN CALL IM_spRequireItem_Pick(SessionID, 'MO'); END //
+BEGIN
+    DROP TEMPORARY TABLE IF EXISTS IM_ttReq;
+    CREATE TEMPORARY TABLE IM_ttReq AS
+    SELECT LEFT(REPLACE(UUID(), '-', ''), 20) AS RowID, '' AS MRowID, k.SOMRowID, k.MPMRowID, '' AS POMRowID, k.MOMRowID, '' AS EOMRowID,
+           '' AS IRSDRowID, k.SODRowID, SUBSTRING_INDEX(k.ViewI3ID, '|', 1) AS ItemID, SUBSTRING_INDEX(SUBSTRING_INDEX(k.ViewI3ID, '|', 2), '|', -1) AS ColorID,
+           IF(k.ViewI3ID LIKE '%|%|%', SUBSTRING_INDEX(k.ViewI3ID, '|', -1), '') AS SizeID, k.AbcID, k.LotID, k.QtyUM1, k.QtyUM2, k.QtyUM3,
+           IFNULL(c.StoreID, '') AS StoreID, '' AS LocalID, '' AS MachineID, '' AS Remark1, '' AS Remark2, k.ViewF3ID,
+           ROW_NUMBER() OVER (ORDER BY k.MOMRowID, k.ViewF3ID, k.ViewI3ID) AS iRow
+      FROM CZ_tblItemList k LEFT JOIN CL_tblItemList c ON c.ItemID = SUBSTRING_INDEX(k.ViewI3ID, '|', 1)
+     WHERE k.SessionID = SessionID AND k.ViewI3ID <> '';
+    CALL IM_spRequireItem_Out('FROM IM_ttReq q WHERE ? = ''''', '');
+    DROP TEMPORARY TABLE IF EXISTS IM_ttReq;
+END //
 -- The equipment orders' part lines (EM_tblDocItem of EO, as EM's result takes them) of the orders ticked under SessionID (IsLoad 0);
 -- IsLoad 1: those kept.
 CREATE PROCEDURE IM_spRequireItem_SEO(IN SessionID VARCHAR(20), IN TransID VARCHAR(10), IN IsLoad BOOLEAN)

@@ -1,6 +1,7 @@
 -- An issue by products (ME, OM's OE through MM_frmMaterialCMO): of the orders picked (CZ_tblSelectedList under SessionID), the
 -- product lines with what they still have to receive (CM1); for the products picked and the quantity to make now (CZ_tblItemList:
--- MOMRowID, ViewI3ID the product, QtyUM1 now, QtyUM2 the order's), the order's material lines for them at that share (CM2); and the
+-- MOMRowID, ViewI3ID the product, or ViewF3ID where IS/IR's picker keeps it, QtyUM1 now, QtyUM2 the order's), the order's material
+-- lines for them at that share (CM2); and the
 -- materials picked in turn (ViewF3ID the product, ViewI3ID the material, QtyUM1) as the issue's lines (CMO).
 
 DELIMITER //
@@ -20,11 +21,11 @@ END //
 
 CREATE PROCEDURE MM_spOrderM_CM2(IN SessionID VARCHAR(20), IN TransIV VARCHAR(10), IN MRowID VARCHAR(20), IN IsLoad BOOLEAN)
 BEGIN
-    SELECT o.OrderID AS MOID, m.SOMRowID, m.MPMRowID, m.MRowID AS MOMRowID, m.SODRowID, z.ViewI3ID AS ViewF3ID,
+    SELECT o.OrderID AS MOID, m.SOMRowID, m.MPMRowID, m.MRowID AS MOMRowID, m.SODRowID, m.ViewF3ID,
            CONCAT(m.MItemID, '|', m.MColorID, '|', m.MSizeID) AS ViewM3ID, '' AS AbcID, '' AS LotID, m.MItemID AS ItemID,
            IFNULL(c.ItemName1, '') AS ItemName1, m.MColorID AS ColorID, m.MSizeID AS SizeID, IFNULL(c.UMID1, '') AS UMID1, m.QtyUM1 AS QtyUM1MO,
            CAST(m.QtyUM1 * z.QtyUM1 / NULLIF(z.QtyUM2, 0) AS DECIMAL(18,4)) AS QtyUM1
-      FROM CZ_tblItemList z JOIN MM_tblOrderM m ON m.MRowID = z.MOMRowID AND m.ViewF3ID = z.ViewI3ID
+      FROM CZ_tblItemList z JOIN MM_tblOrderM m ON m.MRowID = z.MOMRowID AND m.ViewF3ID = IF(z.ViewI3ID <> '', z.ViewI3ID, z.ViewF3ID)
       JOIN MM_tblOrder o ON o.MRowID = m.MRowID LEFT JOIN CL_tblItemList c ON c.ItemID = m.MItemID
      WHERE z.SessionID = SessionID
      ORDER BY o.OrderID, m.iRow;

@@ -188,3 +188,48 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('MZJD', 'Ratio1', 'Ratio1', N'Hệ số NVL', 90, 1, 0, 'N4', 3, 0, 0, 1, 1),
 ('MZJD', 'Ratio2', 'Ratio2', N'Hệ số NC', 90, 1, 0, 'N4', 4, 0, 0, 1, 1),
 ('MZJD', 'Ratio7', 'Ratio7', N'Hệ số SXC', 90, 1, 0, 'N4', 5, 0, 0, 1, 1);
+-- MZ58 (products received from production, MZ_spReport_Lines as MZ57), MZ72 (the full card: MZ52's rows with the norm beside them;
+-- iCost the element's code) and MZR (each product's cost-taking factor at each stage of progress, edited on the screen).
+INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly) VALUES
+('MZ58', N'Bảng kê sản phẩm tính giá thành', 1),
+('MZ72', N'Thẻ tính giá thành toàn bộ', 1),
+('MZR', N'Hệ số nhận phân bổ chi phí (theo tiến độ)', 0);
+INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex, ColBand, IsSum, IsVisible, IsAllowEdit) VALUES
+('MZ58', 'DocumentDate', 'DocumentDate', N'Ngày', 80, 3, 0, '', 1, 0, 0, 1, 0),
+('MZ58', 'DocumentID', 'DocumentID', N'Số chứng từ', 100, 4, 0, '', 2, 0, 0, 1, 0),
+('MZ58', 'TransID', 'TransID', N'Nghiệp vụ', 60, 4, 0, '', 3, 1, 0, 1, 0),
+('MZ58', 'BranchID', 'BranchID', N'Đơn vị', 60, 4, 0, '', 4, 1, 0, 1, 0),
+('MZ58', 'JobID', 'JobID', N'Công việc', 80, 4, 0, '', 5, 1, 0, 1, 0),
+('MZ58', 'ItemID', 'ItemID', N'Sản phẩm', 80, 4, 0, '', 6, 1, 0, 1, 0),
+('MZ58', 'ItemName1', 'ItemName1', N'Tên sản phẩm', 200, 4, 0, '', 7, 1, 0, 1, 0),
+('MZ58', 'ColorID', 'ColorID', N'Màu', 80, 4, 0, '', 8, 1, 0, 1, 0),
+('MZ58', 'SizeID', 'SizeID', N'Size', 80, 4, 0, '', 9, 1, 0, 1, 0),
+('MZ58', 'UM1Name', 'UM1Name', N'ĐVT', 60, 4, 0, '', 10, 1, 0, 1, 0),
+('MZ58', 'QtyUM1', 'QtyUM1', N'Số lượng', 100, 2, 0, 'N2', 11, 1, 1, 1, 0),
+('MZ58', 'UM2Name', 'UM2Name', N'ĐVT 2', 60, 4, 0, '', 12, 1, 0, 1, 0),
+('MZ58', 'QtyUM2', 'QtyUM2', N'Số lượng 2', 100, 2, 0, 'N2', 13, 1, 1, 1, 0),
+('MZ58', 'CostAmt', 'CostAmt', N'Giá trị', 100, 2, 0, 'N2', 14, 1, 1, 1, 0),
+('MZ58', 'OffAcctID', 'OffAcctID', N'TK đối ứng', 80, 4, 0, '', 15, 1, 0, 1, 0),
+('MZ58', 'FItemID', 'FItemID', N'Sản phẩm của lệnh', 80, 4, 0, '', 16, 1, 0, 1, 0),
+('MZ72', 'ItemID', 'ItemID', N'Sản phẩm', 80, 4, 0, '', 1, 0, 0, 1, 0),
+('MZ72', 'ItemName1', 'ItemName1', N'Tên sản phẩm', 200, 4, 0, '', 2, 0, 0, 1, 0),
+('MZ72', 'ColorID', 'ColorID', N'Màu', 80, 4, 0, '', 3, 1, 0, 1, 0),
+('MZ72', 'SizeID', 'SizeID', N'Size', 80, 4, 0, '', 4, 1, 0, 1, 0),
+('MZ72', 'iCost', 'iCost', N'Mã khoản mục', 60, 1, 0, '', 5, 1, 0, 0, 0),
+('MZ72', 'CostName', 'CostName', N'Khoản mục', 200, 4, 0, '', 6, 1, 0, 1, 0),
+('MZ72', 'CostAmtA', 'CostAmtA', N'Dở dang đầu kỳ', 100, 2, 0, 'N2', 7, 1, 1, 1, 0),
+('MZ72', 'CostAmtB', 'CostAmtB', N'Phát sinh', 100, 2, 0, 'N2', 8, 1, 1, 1, 0),
+('MZ72', 'CostAmtC', 'CostAmtC', N'Dở dang cuối kỳ', 100, 2, 0, 'N2', 9, 1, 1, 1, 0),
+('MZ72', 'CostAmtD', 'CostAmtD', N'Tổng giá thành', 100, 2, 0, 'N2', 10, 1, 1, 1, 0),
+('MZ72', 'MUM1Name', 'MUM1Name', N'ĐVT', 60, 4, 0, '', 11, 1, 0, 1, 0),
+('MZ72', 'MQtyUM1', 'MQtyUM1', N'Số lượng', 100, 2, 0, 'N2', 12, 1, 0, 1, 0),
+('MZ72', 'MUM2Name', 'MUM2Name', N'ĐVT 2', 60, 4, 0, '', 13, 1, 0, 1, 0),
+('MZ72', 'MQtyUM2', 'MQtyUM2', N'Số lượng 2', 100, 2, 0, 'N2', 14, 1, 0, 1, 0),
+('MZ72', 'MCostAmt', 'MCostAmt', N'Giá đơn vị', 100, 2, 0, 'N2', 15, 1, 0, 1, 0),
+('MZ72', 'CostAmtN', 'CostAmtN', N'Định mức', 100, 2, 0, 'N2', 16, 1, 1, 1, 0),
+('MZR', 'ItemID', 'ItemID', N'Sản phẩm', 100, 4, 0, '', 1, 0, 0, 1, 0),
+('MZR', 'ItemName1', 'ItemName1', N'Tên sản phẩm', 200, 4, 0, '', 2, 0, 0, 1, 0),
+('MZR', 'ItemGrpID', 'ItemGrpID', N'Nhóm hàng', 80, 4, 0, '', 3, 1, 0, 1, 0);
+INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex, ColBand, IsSum, IsVisible, IsAllowEdit)
+WITH RECURSIVE n (k) AS (SELECT 1 UNION ALL SELECT k + 1 FROM n WHERE k < 15)
+SELECT 'MZR', CONCAT('Track', LPAD(n.k, 2, '0')), CONCAT('Track', LPAD(n.k, 2, '0')), CONCAT(N'Tiến độ ', n.k), 70, 2, 0, 'N2', 3 + n.k, 1, 0, 1, 1 FROM n;

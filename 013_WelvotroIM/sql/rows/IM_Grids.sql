@@ -839,6 +839,21 @@ SELECT g.GridID, IF(g.GridID = 'GEO' AND c.ColName = 'ObjectID', 'DepartID', c.C
         UNION ALL SELECT 'MO2IR', 'PO2IR' UNION ALL SELECT 'OO2IS', 'PO2IR' UNION ALL SELECT 'OO2IR', 'PO2IR' UNION ALL SELECT 'EO2IS', 'PO2IR'
         UNION ALL SELECT 'EO2IR', 'PO2IR') g ON g.Source = c.GridID
  WHERE NOT (g.GridID = 'GEO' AND c.ColName = 'ObjectName1');
+-- IS/IR's issue by products (IM_frmRequireCMO, banded): the orders' products still to make (MO4IS1, MM_spOrderM_CM1) and their
+-- materials at the share picked (MO4IS2, MM_spOrderM_CM2); the order number is fixed on the left with the tick column.
+INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly, IsCount, IsFilterRow, IsGroupPanel, IsShowFooter) VALUES
+('MO4IS1', N'Lệnh SX/GC: sản phẩm', 0, 1, 1, 0, 1), ('MO4IS2', N'Lệnh SX/GC: nguyên liệu theo sản phẩm', 0, 1, 1, 0, 1);
+INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex, IsFixed, IsSum, IsAllowEdit, IsVisible) VALUES
+('MO4IS1', 'MOID', 'MOID', N'Lệnh SX/GC', 100, 4, 0, '', 0, 1, 0, 0, 1), ('MO4IS1', 'OrderDate', 'OrderDate', N'Ngày lệnh', 80, 3, 0, '', 1, 0, 0, 0, 1),
+('MO4IS1', 'FItemID', 'FItemID', N'Sản phẩm', 100, 4, 0, '', 2, 0, 0, 0, 1), ('MO4IS1', 'ItemName1', 'ItemName1', N'Tên sản phẩm', 200, 4, 0, '', 3, 0, 0, 0, 1),
+('MO4IS1', 'FColorID', 'FColorID', N'Màu', 60, 4, 0, '', 4, 0, 0, 0, 1), ('MO4IS1', 'FSizeID', 'FSizeID', N'Cỡ', 60, 4, 0, '', 5, 0, 0, 0, 1),
+('MO4IS1', 'UMID1', 'UMID1', N'ĐVT', 50, 4, 0, '', 6, 0, 0, 0, 1), ('MO4IS1', 'QtyUM1MO', 'QtyUM1MO', N'SL lệnh', 90, 2, 0, 'N2', 7, 0, 1, 0, 1),
+('MO4IS1', 'QtyUM1MF', 'QtyUM1MF', N'SL đã nhập', 90, 2, 0, 'N2', 8, 0, 1, 0, 1), ('MO4IS1', 'QtyUM1RM', 'QtyUM1RM', N'SL còn lại', 90, 2, 0, 'N2', 9, 0, 1, 0, 1),
+('MO4IS1', 'QtyUM1', 'QtyUM1', N'SL làm lần này', 90, 2, 2, 'N2', 10, 0, 1, 1, 1),
+('MO4IS2', 'MOID', 'MOID', N'Lệnh SX/GC', 100, 4, 0, '', 0, 1, 0, 0, 1), ('MO4IS2', 'ItemID', 'ItemID', N'Nguyên liệu', 100, 4, 0, '', 1, 0, 0, 0, 1),
+('MO4IS2', 'ItemName1', 'ItemName1', N'Tên nguyên liệu', 200, 4, 0, '', 2, 0, 0, 0, 1), ('MO4IS2', 'ColorID', 'ColorID', N'Màu', 60, 4, 0, '', 3, 0, 0, 0, 1),
+('MO4IS2', 'SizeID', 'SizeID', N'Cỡ', 60, 4, 0, '', 4, 0, 0, 0, 1), ('MO4IS2', 'UMID1', 'UMID1', N'ĐVT', 50, 4, 0, '', 5, 0, 0, 0, 1),
+('MO4IS2', 'QtyUM1MO', 'QtyUM1MO', N'SL lệnh', 90, 2, 0, 'N2', 6, 0, 1, 0, 1), ('MO4IS2', 'QtyUM1', 'QtyUM1', N'SL yêu cầu', 90, 2, 2, 'N2', 7, 0, 1, 1, 1);
 -- The row menus of the requisition list (IS, shared by IS and IR: IM42 opens IM42 or IM43 on the row's requisition) and of the transfer
 -- list (IX: IM16 opens IM82 on the row's transfer).
 INSERT INTO AP_tblGridMenu (GridID, MenuID, LangID, MenuText, iRow, IsGroup) VALUES
