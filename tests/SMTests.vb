@@ -554,6 +554,60 @@ Public Class SMTests
         Assert.Equal({"10"}, Rows(delivered))
     End Sub
 
+    ' SI's requisition picker brings in the customer's approved requisition T7IS-1 of 10 of the item: 15 is refused as more than the
+    ' requisition line holds, 10 saves.
+    <Fact>
+    Public Sub Delivery_PickingARequisitionSavesWhatItHoldsAndRefusesMore()
+        Clear()
+        Exec("DELETE FROM IM_tblRequireItem WHERE MRowID = 'T7IS'")
+        Exec("DELETE FROM IM_tblRequire WHERE MRowID = 'T7IS'")
+        Exec("INSERT INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, ObjectID, BranchID, TransID, iApp) VALUES ('T7IS', 'T7IS-1', CURDATE(), '" & Customer & "', '" & JS_BranchID & "', 'IS', 3)")
+        Exec("INSERT INTO IM_tblRequire (MRowID, TransIV) VALUES ('T7IS', 'SI')")
+        Exec("INSERT INTO IM_tblRequireItem (RowID, MRowID, ItemID, QtyUM1) VALUES ('T7ISL', 'T7IS', '" & Item & "', 10)")
+        Dim screen = NewNote("SI")
+        PickFrom(Of Welvotro.SM.SM_frmDeliveryGIS)(screen, "txtISID", "DocumentID", "T7IS-1")
+        Session.Find(Of GridView)(screen, "dgvAcct").SetRowCellValue(0, "OffAcctID", "632T7")
+        Session.Find(Of GridView)(screen, "dgvAcct").SetRowCellValue(0, "DisAcctID", "521T7")
+        Dim delivered = "SELECT ROUND(IFNULL(SUM(d.QtyUM1), 0)) FROM SM_tblDeliveryItem d JOIN SM_tblDeliverySub b ON b.RowID = d.RowID WHERE b.IRSRowID = 'T7ISL'"
+        Line(screen, "dgvItem", "VatID", "T7V", "QtyUM", 15D)
+        Save(screen)
+        Assert.Equal({"0"}, Rows(delivered))
+        Line(screen, "dgvItem", "QtyUM", 10D)
+        Save(screen)
+        Assert.Equal({"10"}, Rows(delivered))
+    End Sub
+
+    ' The approved order T7SO-1, 6 of 10 delivered: its approval, which the user gave, is one that a user who is no administrator can't
+    ' withdraw (an administrator still can), and on Sửa its branch, customer and currency stay locked.
+    <Fact>
+    Public Sub Order_DeliveredInPartKeepsItsApprovalFromANonAdministratorAndIsLockedOnEdit()
+        OrderSixDelivered()
+        Exec("UPDATE SM_tblOrder SET OrderDate = CURDATE(), iApp = 3, CreatorID = '" & JS_LoginID & "' WHERE MRowID = 'T7SO'")
+        Exec("UPDATE SM_tblOrderItem SET QtyUM1 = 10 WHERE RowID = 'T7SOL'")
+        Exec("REPLACE INTO AD_tblApproval (MRowID, BranchID, TransID, UserID, iLevel) VALUES ('T7SOA', '" & JS_BranchID & "', 'SO', '" & JS_LoginID & "', 1)")
+        Exec("DELETE FROM AP_tblApprovedLog WHERE MRowID = 'T7SO'")
+        Proc("AP_spApprovedLog_Save", "TransID", "SO", "MRowID", "T7SO", "BranchID", JS_BranchID, "iAppSave", 1, "TaskText", "T7 duyệt", "AssignTo", "", "CreatorID", JS_LoginID)
+        Dim screen = Session.Open("SO")
+        Pick(screen, "OrderID", "T7SO-1")
+        Dim group = Session.Find(Of DevExpress.XtraEditors.GroupControl)(screen, "grbList")
+        group.PerformCustomButtonClick(group.CustomHeaderButtons.Cast(Of DevExpress.XtraEditors.ButtonPanel.IBaseButton).First(Function(b) "Status".Equals(b.Properties.Tag)))
+        Dim bar = Session.Find(Of Welvotro.AP.AP_EntryBar)(screen.MdiParent, "AP_EntryBar")
+        Dim admin = JS_IsAdmin, withdraw As New List(Of Boolean)
+        Try
+            For Each isAdmin In {False, True}
+                JS_IsAdmin = isAdmin
+                Using OnDialog(Of Welvotro.AP.AP_frmApproval)(Sub(f) withdraw.Add(Session.Find(Of Welvotro.Libs.JS_RadioGroup)(f, "optApp").Properties.Items(2).Enabled))
+                    Session.Press(bar, "btnApproval")
+                End Using
+            Next
+        Finally
+            JS_IsAdmin = admin
+        End Try
+        Assert.Equal({False, True}, withdraw)
+        Session.Press(screen, "btnEdit")
+        Assert.Equal({False, False, False}, {"cmbBranchID", "slkObjectID", "cmbOrglID"}.Select(Function(c) Session.Find(Of Control)(screen, c).Enabled).ToArray())
+    End Sub
+
     ' A staged price under the range's lowest or over its highest is listed; one inside it is not, nor one of another currency's range.
     <Fact>
     Public Sub PriceRange_ListsTheStagedPricesOutsideTheRange()

@@ -83,13 +83,16 @@ DELIMITER //
 
 -- The notes, returns and invoices (SI, ST, SV) that Where picks (alias G; TransID is the asking screen's: a screen's Where keeps to
 -- its own kind, a picker's to the documents it takes, e.g. a return's to the notes), with the fields their headers bind (the debt,
--- invoice and customs dates the document's when none is kept, as the screens set them; iInvoiced once an invoice SV takes a line).
+-- invoice and customs dates the document's when none is kept, as the screens set them; iInvoiced once an invoice SV takes a line;
+-- iHadSV, the box "billed" and the lists' default find "iHadSV <= 1": 0 no line billed by an SV, 1 some lines, 2 every line).
 -- The lines' accounts and the debt's second account are not kept apart yet: they come as the note's.
 CREATE PROCEDURE SM_spDelivery_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
     SET @SM_sql = CONCAT('SELECT G.* FROM (SELECT e.MRowID, e.DocumentID, e.DocumentDate, DATE_FORMAT(e.DocumentDate, ''%Y/%m'') AS PeriodID, ',
         'e.EntryTime, e.Memo1, e.Memo2, e.ObjectID, IFNULL(o.ObjectName1, '''') AS ObjectName1, e.BranchID, e.TransID, e.iData, ',
-        'e.OrglID, e.OrglRate, e.iApp, e.iClosed, e.CreatorID, 0 AS iColor, 0 AS iHadSV, '''' AS RefID, ',
+        'e.OrglID, e.OrglRate, e.iApp, e.iClosed, e.CreatorID, 0 AS iColor, '''' AS RefID, ',
+        '(SELECT CASE COUNT(DISTINCT i.RowID) WHEN 0 THEN 0 WHEN COUNT(DISTINCT d.RowID) THEN 2 ELSE 1 END FROM SM_tblDeliveryItem d ',
+        'LEFT JOIN SM_tblInvoiceItem i ON i.RowID = d.RowID AND i.MRowID <> '''' WHERE d.MRowID = e.MRowID) AS iHadSV, ',
         'IF(EXISTS (SELECT 1 FROM SM_tblInvoiceItem i JOIN SM_tblDeliveryItem d ON d.RowID = i.RowID WHERE d.MRowID = e.MRowID AND i.MRowID <> ''''), 1, 0) AS iInvoiced, ',
         'IFNULL(s.DebtDate, e.DocumentDate) AS DebtDate, IFNULL(s.DebtObjID, '''') AS DebtObjID, IFNULL(s.DebtAcctID, '''') AS DebtAcctID, ',
         'IFNULL(s.DebtAcctID, '''') AS DebtAcctID2, IFNULL(s.DebtID, '''') AS DebtID, IFNULL(s.PaymentID, '''') AS PaymentID, ',

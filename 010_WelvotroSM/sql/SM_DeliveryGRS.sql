@@ -1,5 +1,6 @@
 -- The requisition lines a note (IS, SM_frmDeliveryGIS) or a return (IR) may take, with what is left of each in the base unit (its
--- quantity less the notes' lines that carry it), priced as on the order line it came from: IsLoad 0, every line of the
+-- quantity less the notes' lines that carry it), priced as on the order line it came from (the requisition's project, the order line's
+-- signal; the other fields of a note's line as SM_spDeliveryItem_GSO gives them): IsLoad 0, every line of the
 -- requisitions picked under SessionID; IsLoad 1, the lines ticked under SessionID. The picker keeps a ticked line by its
 -- requisition's row, line and number under the source's prefix (ISMRowID, ISDRowID, ISID or IR...).
 
@@ -11,13 +12,15 @@ BEGIN
            e.DocumentID AS RSID, e.DocumentDate AS RSDate, i.RowID AS IRSRowID, '' AS SIMRowID, i.ItemID, IFNULL(c.ItemName1, '') AS ItemName1,
            IFNULL(c.ItemName1, '') AS CellHint, IFNULL(c.iItem, 0) AS iItem, i.ColorID, i.SizeID, i.AbcID, i.LotID,
            IFNULL(c.UMID1, '') AS UMID, IFNULL(c.UMID1, '') AS UMID1, IFNULL(c.UMID2, '') AS UMID2, IFNULL(c.UMID3, '') AS UMID3,
-           IFNULL(c.Factor, 1) AS Factor, IFNULL(c.Factor1, 1) AS Factor1, IFNULL(c.Factor3, 1) AS Factor3, q.QtyLeft AS QtyUM,
+           IFNULL(c.Factor, 1) AS Factor, IFNULL(c.Factor1, 1) AS Factor1, IFNULL(c.Factor3, 1) AS Factor3, IFNULL(c.iDecUM, 0) AS iDecUM,
+           IFNULL(c.iDecUM1, 0) AS iDecUM1, IFNULL(c.iDecUM2, 0) AS iDecUM2, IFNULL(c.iDecUM3, 0) AS iDecUM3, q.QtyLeft AS QtyUM,
            q.QtyLeft AS QtyUM1, 0 AS QtyUM2, 0 AS QtyUM3, q.Unit AS UnitUM, ROUND(q.Unit * q.QtyLeft, 2) AS OrglAmt,
            ROUND(q.Unit * q.QtyLeft * IFNULL(s.OrglRate, 1), 0) AS BaseAmt, 0 AS PercentDis, 0 AS OrglAmtDis, 0 AS BaseAmtDis,
            ROUND(q.Unit * q.QtyLeft, 2) AS OrglAmtBefVat, ROUND(q.Unit * q.QtyLeft * IFNULL(s.OrglRate, 1), 0) AS BaseAmtBefVat,
            IFNULL(o.VatID, '') AS VatID, 0 AS OrglAmtVat, 0 AS BaseAmtVat, IF(i.StoreID = '', IFNULL(c.StoreID, ''), i.StoreID) AS StoreID,
            i.LocalID, IFNULL(c.IvmAcctID, '') AS IvmAcctID, IFNULL(c.OffAcctID, '') AS OffAcctID, IFNULL(c.SaleAcctID, '') AS SaleAcctID,
-           i.Remark1, i.Remark2, 0 AS iRow, i.MRowID AS ISMRowID, i.RowID AS ISDRowID, e.DocumentID AS ISID, i.MRowID AS IRMRowID,
+           '' AS DisAcctID, e.ProjID, IFNULL(o.SignalID, '') AS SignalID, 0 AS CostUM1, 0 AS CostUM2, 0 AS CostAmt, '' AS IdentityID,
+           '' AS RdRowID, i.Remark1, i.Remark2, '' AS Label, 0 AS iRow, i.MRowID AS ISMRowID, i.RowID AS ISDRowID, e.DocumentID AS ISID, i.MRowID AS IRMRowID,
            i.RowID AS IRDRowID, e.DocumentID AS IRID, '' AS SIID, 0 AS IsScale,
            0 AS IsFixed, 0 AS IsGift, ROUND(q.Unit * q.QtyLeft, 2) AS OrglAmtAftVat,
            ROUND(q.Unit * q.QtyLeft * IFNULL(s.OrglRate, 1), 0) AS BaseAmtAftVat

@@ -210,11 +210,17 @@ BEGIN
     HAVING QtyUM > SOQtyUM;
 END //
 
--- The staged lines that take more of a stock reservation (IRSRowID) than it holds: no screen makes reservations on this database
--- yet, so a line carries none and none is over.
+-- The staged lines that take more of a requisition line (IRSRowID, taken from IS or IR) than it holds, in the base unit, counting
+-- the other notes' lines that carry it (grid SILMT, the requisition's number as EntryID).
 CREATE PROCEDURE SM_spDeliveryItem_LimitRS(IN SessionID VARCHAR(20), IN MRowID VARCHAR(20))
 BEGIN
-    SELECT t.RowID, t.ItemID, t.QtyUM FROM SM_tblDeliveryTmp t WHERE t.SessionID = SessionID AND t.IRSRowID <> '' AND FALSE;
+    SELECT t.RowID, e.DocumentID AS EntryID, t.ItemID, IFNULL(c.ItemName1, '') AS ItemName1, r.QtyUM1 AS SOQtyUM,
+           t.QtyUM1 + IFNULL((SELECT SUM(x.QtyUM1) FROM SM_tblDeliverySub b JOIN SM_tblDeliveryItem x ON x.RowID = b.RowID
+                               WHERE b.IRSRowID = t.IRSRowID AND b.MRowID <> IFNULL(MRowID, '')), 0) AS QtyUM
+      FROM SM_tblDeliveryTmp t JOIN IM_tblRequireItem r ON r.RowID = t.IRSRowID JOIN GA_tblEntry e ON e.MRowID = r.MRowID
+      LEFT JOIN CL_tblItemList c ON c.ItemID = t.ItemID
+     WHERE t.SessionID = SessionID
+    HAVING QtyUM > SOQtyUM;
 END //
 
 -- The lines staged under SessionID by a quotation (SQ), an order (SO) or a note (SI, ST) whose unit price lies outside the price range

@@ -132,22 +132,43 @@ CREATE TABLE SM_tblDeliveryCom LIKE SM_tblOrderCom;
 
 DELIMITER //
 
+-- How far order MRowID is carried out, in percent of its lines' base quantity (SO's bar prgSO and the edit locks that read it;
+-- AP_tblEntryMap's ProgrFn for the approval's withdraw rule): a parent order's lines ordered by its child orders (SODRowID), another
+-- order's lines delivered by the notes less the returns (SM_tblDeliverySub by SODRowID, as SM's order reports count ProgrSO).
+CREATE FUNCTION SM_fnOrderProgr(MRowID VARCHAR(20)) RETURNS DECIMAL(18,2)
+    READS SQL DATA
+BEGIN
+    DECLARE vQty DECIMAL(18,4); DECLARE vDone DECIMAL(18,4);
+    SELECT SUM(d.QtyUM1), SUM(IF(o.IsParent, (SELECT IFNULL(SUM(c.QtyUM1), 0) FROM SM_tblOrderItem c WHERE c.SODRowID = d.RowID),
+               (SELECT IFNULL(SUM(IF(e.TransID = 'ST', -1, 1) * i.QtyUM1), 0) FROM SM_tblDeliverySub b JOIN SM_tblDeliveryItem i ON i.RowID = b.RowID
+                  JOIN GA_tblEntry e ON e.MRowID = i.MRowID WHERE b.SODRowID = d.RowID)))
+      INTO vQty, vDone
+      FROM SM_tblOrder o JOIN SM_tblOrderItem d ON d.MRowID = o.MRowID WHERE o.MRowID = MRowID;
+    RETURN IF(IFNULL(vQty, 0) = 0, 0, LEAST(100, GREATEST(0, ROUND(vDone * 100 / vQty, 2))));
+END //
+
 -- The order list of SM_frmOrder (alias S in the screen's Where), with the fields its header binds and its lines' totals (number and
 -- date also as DocumentID/DocumentDate, which IM's pickers read): the orders of TransID; a picker passing another kind (SI's, ST's,
--- the master plan's) gets every order.
+-- the master plan's) gets every order. ProgrSO is SM_fnOrderProgr; ProgrMP the share of the lines' base quantity that production's
+-- master plans took (MM_tblMasterR by SODRowID). iColor is what the dashboard's tile counts (SM_spOrder_DBA): of UserID's open orders,
+-- 2 awaiting approval (iApp below 3), and of the approved ones by their ship date 3 not yet due, 4 due today, 5 overdue; else 0.
 CREATE PROCEDURE SM_spOrder_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
     SET @SM_sql = CONCAT('SELECT S.* FROM (SELECT o.*, DATE_FORMAT(o.OrderDate, ''%Y/%m'') AS PeriodID, o.OrderID AS DocumentID, o.OrderDate AS DocumentDate, ',
         'IFNULL(c.ObjectName1, '''') AS ObjectName1, IFNULL(c.NationID, '''') AS NationID, ',
         'IFNULL((SELECT g.SNSigner FROM CL_tblObjectSigner g WHERE g.RowID = o.ObjSignID), '''') AS SNSigner, ',
-        '0 AS ProgrSO, 0 AS ProgrMP, 0 AS iColor, ',
+        'SM_fnOrderProgr(o.MRowID) AS ProgrSO, ',
+        'IFNULL(LEAST(100, ROUND((SELECT SUM(r.QtyUM1) FROM MM_tblMasterR r JOIN SM_tblOrderItem d ON d.RowID = r.SODRowID WHERE d.MRowID = o.MRowID) * 100 / ',
+        '(SELECT NULLIF(SUM(d.QtyUM1), 0) FROM SM_tblOrderItem d WHERE d.MRowID = o.MRowID), 2)), 0) AS ProgrMP, ',
+        'CASE WHEN o.iClosed <> 0 OR o.CreatorID <> ? THEN 0 WHEN o.iApp < 3 THEN 2 WHEN DATE(o.DevDateShip) > CURDATE() THEN 3 ',
+        'WHEN DATE(o.DevDateShip) = CURDATE() THEN 4 WHEN DATE(o.DevDateShip) < CURDATE() THEN 5 ELSE 0 END AS iColor, ',
         '(SELECT IFNULL(SUM(d.OrglAmt), 0) FROM SM_tblOrderItem d WHERE d.MRowID = o.MRowID) AS OrglAmt, ',
         '(SELECT IFNULL(SUM(d.BaseAmt), 0) FROM SM_tblOrderItem d WHERE d.MRowID = o.MRowID) AS BaseAmt ',
         'FROM SM_tblOrder o LEFT JOIN CL_tblObjectList c ON c.ObjectID = o.ObjectID ',
         'WHERE (o.TransID = ? OR ? NOT IN (SELECT x.TransID FROM SM_tblOrder x))) S ',
         IFNULL(`Where`, ''), ' ORDER BY S.OrderDate, S.OrderID');
     PREPARE SM_stmt FROM @SM_sql;
-    EXECUTE SM_stmt USING TransID, TransID;
+    EXECUTE SM_stmt USING UserID, TransID, TransID;
     DEALLOCATE PREPARE SM_stmt;
 END //
 

@@ -75,12 +75,23 @@ ALTER TABLE SM_tblQuoteComTmp ADD SessionID VARCHAR(20) NOT NULL FIRST, DROP PRI
 
 DELIMITER //
 
+-- How far quote MRowID is carried out, in percent of its lines' base quantity that orders took (SM_tblOrderItem by SQDRowID): SQ's bar
+-- prgSQ, and AP_tblEntryMap's ProgrFn for the approval's withdraw rule.
+CREATE FUNCTION SM_fnQuoteProgr(MRowID VARCHAR(20)) RETURNS DECIMAL(18,2)
+    READS SQL DATA
+BEGIN
+    DECLARE vQty DECIMAL(18,4); DECLARE vDone DECIMAL(18,4);
+    SELECT SUM(q.QtyUM1), SUM((SELECT IFNULL(SUM(o.QtyUM1), 0) FROM SM_tblOrderItem o WHERE o.SQDRowID = q.RowID)) INTO vQty, vDone
+      FROM SM_tblQuoteItem q WHERE q.MRowID = MRowID;
+    RETURN IF(IFNULL(vQty, 0) = 0, 0, LEAST(100, ROUND(vDone * 100 / vQty, 2)));
+END //
+
 -- The quote list of SM_frmQuote (alias Q in the screen's Where), with the fields its header binds and its lines' totals: the quotes
 -- of TransID; a picker passing another kind (SO's, SM_clsOrderGet) gets every quote.
 CREATE PROCEDURE SM_spQuote_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
     SET @SM_sql = CONCAT('SELECT Q.* FROM (SELECT q.*, DATE_FORMAT(q.QuoteDate, ''%Y/%m'') AS PeriodID, ',
-        'IFNULL(c.ObjectName1, '''') AS ObjectName1, IFNULL(s.SNSigner, '''') AS SNSigner, 0 AS ProgrSQ, 0 AS iColor, ',
+        'IFNULL(c.ObjectName1, '''') AS ObjectName1, IFNULL(s.SNSigner, '''') AS SNSigner, SM_fnQuoteProgr(q.MRowID) AS ProgrSQ, 0 AS iColor, ',
         '(SELECT IFNULL(SUM(d.OrglAmt), 0) FROM SM_tblQuoteItem d WHERE d.MRowID = q.MRowID) AS OrglAmt, ',
         '(SELECT IFNULL(SUM(d.BaseAmt), 0) FROM SM_tblQuoteItem d WHERE d.MRowID = q.MRowID) AS BaseAmt ',
         'FROM SM_tblQuote q LEFT JOIN CL_tblObjectList c ON c.ObjectID = q.ObjectID ',

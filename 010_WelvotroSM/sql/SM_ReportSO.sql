@@ -1,7 +1,7 @@
 -- SM's order reports over the orders that SO's screen saves (SM_tblOrder, SM_tblOrderItem) and the notes that deliver them (SM_tblDeliverySub
 -- by SODRowID; a return's lines count minus): SM61/SM69 SM_rpt61Trial (each line ordered, delivered, left), SM63 SM_rpt63Logs (the notes of
 -- the orders), SM64 SM_rpt64Schd (what is left by delivery date), SM65 SM_rpt65Parent (parent orders and their child orders' lines), SM66
--- SM_rpt66Closed (the closed orders), SM72 SM_rpt72Lists (the orders), SM73 SM_rpt73Implm (the master plans' lines), SM71 SM_rpt71Trial (what production's plans took of them). Filters and output
+-- SM_rpt66Closed (the closed orders), SM72 SM_rpt72Lists (the orders), SM73 SM_rpt73Implm (the master plans' lines and their orders' production by stage), SM71 SM_rpt71Trial (what production's plans took of them). Filters and output
 -- as SM_Report.sql's.
 
 DELIMITER //
@@ -142,17 +142,16 @@ END //
 
 -- Kế hoạch giao hàng: the master plans dated Date1..Date2 (iSM 2: the open ones) of the branches picked, each line with its order (iObject
 -- as SM_spReport_Orders'; StageID: the lines whose order line production orders of those stages make, MM_tblOrderF by SODRowID) and
--- its quantity under its delivery day (PM_spReport_Days); SM_tmp73Implm5 holds no production stages (SM's plans keep none).
+-- its quantity under its delivery day (PM_spReport_Days); the stages of those production orders (SM_tmp73Implm5, SM_spReport_MO) are
+-- the list's column pairs: what of the line's order line went into production at the stage (Dyn<StageID>1) and was received (Dyn<StageID>2).
 CREATE PROCEDURE SM_rpt73Implm(IN SessionID VARCHAR(50), IN Date1 DATE, IN Date2 DATE, IN ObjectID VARCHAR(250), IN SMID VARCHAR(250),
     IN SOID VARCHAR(250), IN StageID VARCHAR(250), IN iSM TINYINT, IN iObject TINYINT, IN IsReturn BOOLEAN, IN OutputName VARCHAR(100))
 BEGIN
-    DROP TEMPORARY TABLE IF EXISTS SM_tmpOut;
-    CREATE TEMPORARY TABLE SM_tmpOut AS SELECT '' AS StageID, '' AS StageName1 LIMIT 0;
-    CALL SM_spReport_Output(OutputName, 'SM_tmp73Implm5', 0);
-    CREATE TEMPORARY TABLE SM_tmpOut AS
+    DROP TEMPORARY TABLE IF EXISTS SM_tmpPlan;
+    CREATE TEMPORARY TABLE SM_tmpPlan AS
     SELECT m.MRowID, m.MasterID AS SMID, m.MasterDate, m.Date1, m.Date2, m.AssigneeID, m.Memo1, m.iClosed, IFNULL(r.OrderID, '') AS SOID,
            IFNULL(r.ObjectID, '') AS ObjectID, IFNULL(o.ObjectName1, '') AS ObjectName1, IFNULL(d.ItemID, '') AS ItemID,
-           IFNULL(c.ItemName1, '') AS ItemName1, i.DevDate, i.QtyUM1, i.QtyUM2, i.QtyUM3, i.ContNo
+           IFNULL(c.ItemName1, '') AS ItemName1, i.DevDate, i.QtyUM1, i.QtyUM2, i.QtyUM3, i.ContNo, i.SODRowID, i.RowID AS SMDRowID, i.iRow
       FROM SM_tblMaster m JOIN SM_tblMasterItem i ON i.MRowID = m.MRowID LEFT JOIN SM_tblOrder r ON r.MRowID = i.SOMRowID
       LEFT JOIN SM_tblOrderItem d ON d.RowID = i.SODRowID LEFT JOIN CL_tblObjectList o ON o.ObjectID = r.ObjectID
       LEFT JOIN CL_tblItemList c ON c.ItemID = d.ItemID
@@ -161,8 +160,25 @@ BEGIN
        AND PM_fnPick(SessionID, 'CLO', ObjectID, IFNULL(r.ObjectID, '')) AND PM_fnPick(SessionID, 'SM', SMID, m.MasterID)
        AND PM_fnPick(SessionID, 'SO', SOID, IFNULL(r.OrderID, ''))
        AND (IFNULL(StageID, '') IN ('', '%') OR EXISTS (SELECT 1 FROM MM_tblOrderF f JOIN MM_tblOrder g ON g.MRowID = f.MRowID
-                                                        WHERE f.SODRowID = i.SODRowID AND i.SODRowID <> '' AND PM_fnPick(SessionID, 'CLXMS', StageID, g.StageID)))
-     ORDER BY m.MasterDate, m.MasterID, i.iRow;
+                                                        WHERE f.SODRowID = i.SODRowID AND i.SODRowID <> '' AND PM_fnPick(SessionID, 'CLXMS', StageID, g.StageID)));
+    DROP TEMPORARY TABLE IF EXISTS SM_tmpLine;
+    CREATE TEMPORARY TABLE SM_tmpLine AS
+    SELECT d.RowID, r.OrderID AS SOID, d.DevDate FROM SM_tblOrderItem d JOIN SM_tblOrder r ON r.MRowID = d.MRowID
+     WHERE d.RowID IN (SELECT p.SODRowID FROM SM_tmpPlan p);
+    CALL SM_spReport_MO(SessionID, StageID);
+    DROP TEMPORARY TABLE IF EXISTS SM_tmpOut;
+    CREATE TEMPORARY TABLE SM_tmpOut AS SELECT DISTINCT m.StageID, m.StageName1 FROM SM_tmpMO m;
+    CALL SM_spReport_OutputKeep(OutputName, 'SM_tmp73Implm5');
+    SET @SM_cols = (SELECT GROUP_CONCAT(CONCAT(', (SELECT IFNULL(SUM(m.QtyUM1), 0) FROM SM_tmpMO m WHERE m.SODRowID = p.SODRowID AND m.StageID = ',
+                                               QUOTE(t.StageID), ') AS `Dyn', REPLACE(t.StageID, '`', '``'), '1`',
+                                               ', (SELECT IFNULL(SUM(m.QtyMF), 0) FROM SM_tmpMO m WHERE m.SODRowID = p.SODRowID AND m.StageID = ',
+                                               QUOTE(t.StageID), ') AS `Dyn', REPLACE(t.StageID, '`', '``'), '2`') ORDER BY t.StageID SEPARATOR '')
+                      FROM (SELECT DISTINCT s.StageID FROM SM_tmpMO s) t);
+    SET @SM_sql = CONCAT('CREATE TEMPORARY TABLE SM_tmpOut AS SELECT p.*', IFNULL(@SM_cols, ''),
+                         ' FROM SM_tmpPlan p ORDER BY p.MasterDate, p.SMID, p.iRow');
+    PREPARE SM_stmt FROM @SM_sql; EXECUTE SM_stmt; DEALLOCATE PREPARE SM_stmt;
+    DROP TEMPORARY TABLE IF EXISTS SM_tmpMO;
+    DROP TEMPORARY TABLE IF EXISTS SM_tmpPlan;
     CALL PM_spReport_Days('SM_tmpOut', 'DevDate', 'QtyUM1', Date1 - INTERVAL 1 DAY, Date2);
     CALL SM_spReport_Output(OutputName, 'SM_tmp73Implm1,SM_tmp73Implm2', IsReturn);
 END //

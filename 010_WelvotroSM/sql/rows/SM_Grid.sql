@@ -58,11 +58,11 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('SOC', 'BaseAmt', 'BaseAmt', N'Doanh số', 110, 2, 0, 'B', 6, 1, 0, 1),
 ('SOC', 'ComAmt', 'ComAmt', N'Hoa hồng', 110, 2, 2, 'B', 7, 1, 1, 1);
 -- SO's find bar: the fields of SM_spOrder_Find's list that the screen's default find (iClosed, OrderDate or PeriodID by the
--- voucher's iLoad) and a report's drill-down (OrderID) fill.
+-- voucher's iLoad), a report's drill-down (OrderID) and the dashboard tile's click (iColor) fill.
 INSERT INTO AP_tblFindBar (FindID, DataFind, DataField, DataType, DataCaption1, DataCaption2, DataFunc, iRow) VALUES
 ('SO', 'OrderID', 'OrderID', 4, N'Số đơn hàng', 'Number', 'Like', 1), ('SO', 'ObjectID', 'ObjectID', 4, N'Khách hàng', 'Customer', 'Like', 2),
 ('SO', 'OrderDate', 'OrderDate', 3, N'Ngày', 'Date', '=', 3), ('SO', 'PeriodID', 'PeriodID', 4, N'Kỳ', 'Period', 'Like', 4),
-('SO', 'iClosed', 'iClosed', 1, N'Đã đóng', 'Closed', '=', 5);
+('SO', 'iClosed', 'iClosed', 1, N'Đã đóng', 'Closed', '=', 5), ('SO', 'iColor', 'iColor', 1, N'Tình trạng', 'Status', '=', 6);
 -- SI's and ST's the same on SM_spDelivery_Find's list (alias G): the number a drill-down fills (DocumentID), and the date, period,
 -- iHadSV and iClosed of their default finds. IsNoneVat, which their iLoad 0 find also asks for, is left out: with it the list would
 -- drop every note saved with the box unticked, as notes are by default.

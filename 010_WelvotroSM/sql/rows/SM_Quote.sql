@@ -1,8 +1,8 @@
--- SQ (SM_frmQuote): the transaction, its AP_tblEntryMap row, and its grid layouts as SO's (SM_Grid.sql) on the quote's columns: the
+-- SQ (SM_frmQuote): the transaction, its AP_tblEntryMap row (progress SM_fnQuoteProgr), and its grid layouts as SO's (SM_Grid.sql) on the quote's columns: the
 -- list SQ, the lines SQI (with their store, which SM_frmQuote.GridItem fills) and their other view SQX (SM_spQuoteItem_Load), the
 -- commissions SQC.
 INSERT INTO AD_tblTransList (TransID, TransName1, ModuleID, iRow) SELECT l.MenuID, l.MenuName1, l.ModuleID, l.iRow FROM AD_tblMenuList l WHERE l.MenuID = 'SQ';
-INSERT INTO AP_tblEntryMap (TransID, TblName, IDName, DateName) VALUES ('SQ', 'SM_tblQuote', 'QuoteID', 'QuoteDate');
+INSERT INTO AP_tblEntryMap (TransID, TblName, IDName, DateName, ProgrFn) VALUES ('SQ', 'SM_tblQuote', 'QuoteID', 'QuoteDate', 'SM_fnQuoteProgr');
 INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly, IsCount, IsFilterRow, IsGroupPanel, IsShowFooter) VALUES
 ('SQ', N'Báo giá', 1, 0, 1, 0, 1),
 ('SQI', N'Báo giá: mặt hàng', 0, 0, 0, 0, 1),
