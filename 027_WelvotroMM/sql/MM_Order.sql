@@ -127,12 +127,13 @@ END //
 
 -- The orders of TransID (every order for a caller that is not itself an order, MO or OO) that Where selects (alias M = the order; A = the user's right on its branch, read by the list's Except);
 -- number and date also as DocumentID/DocumentDate, which IM's pickers read; ProcPer and ProgrMF how far it is received
--- (MM_fnOrderProgr), ProgrMM how far its materials are issued (IM's lines out to it, less those back in, over its material lines).
+-- (MM_fnOrderProgr), ProgrMM how far its materials are issued (IM's lines out to it, less those back in, over its material lines);
+-- iColor, on UserID's own orders, what the dashboard's tile counts, as SO's list.
 CREATE PROCEDURE MM_spOrder_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
     SET @MM_user = IFNULL(UserID, ''), @MM_trans = IFNULL(TransID, '');
     SET @MM_sql = CONCAT('SELECT M.* FROM (SELECT o.*, DATE_FORMAT(o.OrderDate, ''%Y/%m'') AS PeriodID, o.OrderID AS DocumentID, o.OrderDate AS DocumentDate, ',
-        'IFNULL(c.ObjectName1, '''') AS ObjectName1, MM_fnOrderProgr(o.MRowID) AS ProcPer, MM_fnOrderColor(o.MRowID) AS iColor, ',
+        'IFNULL(c.ObjectName1, '''') AS ObjectName1, MM_fnOrderProgr(o.MRowID) AS ProcPer, IF(o.CreatorID = @MM_user, MM_fnOrderColor(o.MRowID), 0) AS iColor, ',
         'MM_fnOrderProgr(o.MRowID) AS ProgrMF, CAST(IFNULL(LEAST(100, GREATEST(0, (SELECT SUM(IF(i.IsInput OR e.SysID = ''MOC'', -i.QtyUM1, i.QtyUM1)) ',
         'FROM IM_tblEntryItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID WHERE i.MOMRowID = o.MRowID ',
         'AND NOT (i.IsInput AND EXISTS (SELECT 1 FROM MM_tblOrderF p WHERE p.MRowID = i.MOMRowID AND p.FItemID = i.ItemID))) * 100 ',
