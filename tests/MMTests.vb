@@ -587,6 +587,108 @@ Public Class MMTests
         Assert.Equal({"3", "3"}, Rows("SELECT iApp FROM MM_tblNorm WHERE FItemID = '" & Product & "'"))
     End Sub
 
+    ' MN on product item, moved to from the list's first row (product T38A): its versions and lines shown, the action bar's button
+    ' pressed, and the material page's tools.
+    Private Shared Function NormScreen(item As String, button As String) As Form
+        Exec("REPLACE INTO CL_tblItemList (ItemID, ItemName1, iItem) VALUES ('T38A', 'Sản phẩm đầu', 7)")
+        Dim screen = Session.Open("MN")
+        Dim list = Session.Find(Of DevExpress.XtraGrid.Views.BandedGrid.BandedGridView)(screen, "dgbList")
+        list.FocusedRowHandle = Enumerable.Range(0, list.RowCount).First(Function(i) CStr(list.GetRowCellValue(i, "FItemID")) = item)
+        Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabList").SelectedTabPage = Session.Find(Of DevExpress.XtraTab.XtraTabPage)(screen, "pageItem")
+        Application.DoEvents()
+        If button <> "" Then Session.Press(screen, button)
+        Dim detail = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabDetail")
+        detail.GetType().GetMethod("RaiseHeaderButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(detail, {detail.CustomHeaderButtons(0)})
+        Application.DoEvents()
+        Return screen
+    End Function
+
+    ' MN's btnCopy1: a new norm of a second product takes the approved norm picked in the dialog, and saves with its material.
+    <Fact>
+    Public Sub Norm_CopyTakesTheLinesOfAnotherProductsApprovedNorm()
+        Norm()
+        Exec("REPLACE INTO CL_tblItemList (ItemID, ItemName1, UMID, UMID1, Factor, Factor1, iItem) VALUES ('T38P2', 'Áo thử 2', 'CAI', 'CAI', 1, 1, 7)")
+        Exec("DELETE m, n FROM MM_tblNorm n LEFT JOIN MM_tblNormM m ON m.MRowID = n.MRowID WHERE n.FItemID = 'T38P2'")
+        Dim screen = NormScreen("T38P2", "btnAdd")
+        OnDialog(Of MM.MM_frmNormCopy1Norm)(Sub() Session.Press(screen, "btnCopy1"), Sub(f)
+                                                                                     Dim norms = Session.Find(Of GridView)(f, "dgvList")
+                                                                                     norms.FocusedRowHandle = Enumerable.Range(0, norms.RowCount).Single(Function(i) CStr(norms.GetRowCellValue(i, "MRowID")) = "T38N1")
+                                                                                     Session.Press(f, "btnSelected")
+                                                                                 End Sub)
+        Using Session.Answer(DialogResult.Cancel)
+            Session.Press(screen, "btnSave")
+        End Using
+        Assert.Equal({Material & "|2.500000"}, Rows("SELECT m.MItemID, m.QtyUM1 FROM MM_tblNorm n JOIN MM_tblNormM m ON m.MRowID = n.MRowID WHERE n.FItemID = 'T38P2'"))
+    End Sub
+
+    ' MN's btnRowCopy: the focused material line goes to the product's other version ticked in the dialog.
+    <Fact>
+    Public Sub Norm_RowCopyGivesTheLineToTheVersionTicked()
+        Norm()
+        Exec("UPDATE MM_tblNorm SET iApp = 1 WHERE MRowID = 'T38N1'")
+        Exec("INSERT INTO MM_tblNorm (MRowID, FItemID, FColorID, VerID, VerDate1, iApp) VALUES ('T38N2', '" & Product & "', 'T38R', 'SX', CURDATE(), 1)")
+        SetupAP.IsColor = True
+        Try
+            Dim screen = NormScreen(Product, "")
+            OnDialog(Of MM.MM_frmNormCopy1Row)(Sub() Session.Press(screen, "btnRowCopy"), Sub(f)
+                                                                                        Dim norms = Session.Find(Of JS_GridBand)(f, "dgbList")
+                                                                                        norms.CheckSelection.SelectRow(Enumerable.Range(0, norms.RowCount).Single(Function(i) CStr(norms.GetRowCellValue(i, "MRowID")) = "T38N2"), True)
+                                                                                        Session.Press(f, "btnAdd")
+                                                                                    End Sub)
+        Finally
+            SetupAP.IsColor = False
+        End Try
+        Assert.Equal({Material & "|2.500000"}, Rows("SELECT MItemID, QtyUM1 FROM MM_tblNormM WHERE MRowID = 'T38N2'"))
+    End Sub
+
+    ' MN's btnExcel: the sheet's material lines take the version's place and save.
+    <Fact>
+    Public Sub Norm_ExcelLinesSaveInPlaceOfTheVersionsLines()
+        Norm()
+        Exec("UPDATE MM_tblNorm SET iApp = 1 WHERE MRowID = 'T38N1'")
+        Sheet("MM_tmpNormM", "SELECT '" & Material & "' AS MItemID, '' AS MColorID, '' AS MSizeID, 3 AS LossPer, 1.5 AS QtyUM1, 0 AS QtyUM2, 0 AS QtyUM3, 'Excel' AS Remark1")
+        Dim screen = NormScreen(Product, "btnEdit")
+        Using Session.Answer(DialogResult.OK)
+            Session.Press(screen, "btnExcel")
+        End Using
+        Using Session.Answer(DialogResult.Cancel)
+            Session.Press(screen, "btnSave")
+        End Using
+        Assert.Equal({Material & "|1.500000|3.0000|Excel"}, Rows("SELECT MItemID, QtyUM1, LossPer, Remark1 FROM MM_tblNormM WHERE MRowID = 'T38N1'"))
+    End Sub
+
+    ' MP from production request T38SM-1 (60 of a sales order line of 100): 80 is refused and nothing saved; 60 saves.
+    <Fact>
+    Public Sub MasterPlan_RefusesMoreThanItsProductionRequest()
+        Norm()
+        Exec("REPLACE INTO SM_tblOrder (MRowID, OrderID, OrderDate) VALUES ('T38SO', 'T38SO-1', CURDATE())")
+        Exec("REPLACE INTO SM_tblOrderItem (RowID, MRowID, ItemID, ColorID, SizeID, QtyUM1, DevDate) VALUES ('T38SD1', 'T38SO', '" & Product & "', '', '', 100, CURDATE())")
+        Exec("REPLACE INTO SM_tblMaster (MRowID, MasterID, MasterDate) VALUES ('T38SM', 'T38SM-1', CURDATE())")
+        Exec("REPLACE INTO SM_tblMasterItem (RowID, MRowID, SOMRowID, SODRowID, QtyUM1) VALUES ('T38SM1', 'T38SM', 'T38SO', 'T38SD1', 60)")
+        Exec("DELETE m, r FROM MM_tblMaster m JOIN MM_tblMasterR r ON r.MRowID = m.MRowID WHERE r.SMMRowID = 'T38SM'")
+        Exec("UPDATE SM_tblSetup SET IsOverSO = 1") : Welvotro.AP.AP_Shared.SetupSM.DataGet()
+        Dim saved = Function() Rows("SELECT r.QtyUM1 FROM MM_tblMasterR r JOIN MM_tblMaster m ON m.MRowID = r.MRowID WHERE m.Memo1 = 'T38 theo yêu cầu' AND r.SMMRowID = 'T38SM'")
+        Try
+            Dim screen = Session.Open("MP"), bar = Session.Find(Of Control)(screen, "JS_ActionBar1")
+            Session.Press(bar, "btnAdd")
+            Session.Enter(screen, "txtMemo1", "T38 theo yêu cầu")
+            Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabDetail")
+            tabs.GetType().GetMethod("RaiseHeaderButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(tabs, {tabs.CustomHeaderButtons(0)})
+            Session.Enter(screen, "txtSMID", "T38SM-1")
+            Session.Press(screen, "btnSMID")
+            For Each qty In {80D, 60D}
+                Session.Find(Of GridView)(screen, "dgvItemR").SetRowCellValue(0, "QtyUM1", qty)
+                Using Session.Answer(DialogResult.Cancel)
+                    Session.Press(bar, "btnSave")
+                End Using
+                If qty = 80D Then Assert.Empty(saved())
+            Next
+        Finally
+            Exec("UPDATE SM_tblSetup SET IsOverSO = 0") : Welvotro.AP.AP_Shared.SetupSM.DataGet()
+        End Try
+        Assert.Equal({"60.0000"}, saved())
+    End Sub
+
     ' MP's detailed plan: a first level takes the plan's 4 products, their norm asks 4 x 2.5 x 1.1 = 11 of the material; with 3 in
     ' stock the rest (8) is bought; the level saves, comes back on edit and is locked once a second level inherits it.
     <Fact>

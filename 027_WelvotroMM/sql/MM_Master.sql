@@ -212,11 +212,20 @@ BEGIN
     HAVING SUM(t.QtyUM1) + QtyUM1MP > s.QtyUM1;
 END //
 
--- The same for production requests (SMMRowID): SM keeps no production request table yet, so no line is over.
+-- The same for production requests: the staged lines taken from a request line (SM_tblMasterItem of request SMMRowID and sales order
+-- line SODRowID, as MM_spMasterR_GSM offers it) that ask more than it has left after the other plans (not MRowID).
 CREATE PROCEDURE MM_spMaster_Over2(IN SessionID VARCHAR(20), IN MRowID VARCHAR(20))
 BEGIN
-    SELECT '' AS SMID, '' AS ItemID, '' AS ItemName1, '' AS ColorID, '' AS SizeID, '' AS UMID1, 0.0 AS QtyUM1SM, 0.0 AS QtyUM1MP,
-           0.0 AS QtyUM1 FROM DUAL WHERE FALSE;
+    SELECT h.MasterID AS SMID, t.ItemID, IFNULL(c.ItemName1, '') AS ItemName1, t.ColorID, t.SizeID, IFNULL(c.UMID1, '') AS UMID1,
+           s.QtyUM1 AS QtyUM1SM,
+           (SELECT IFNULL(SUM(r.QtyUM1), 0) FROM MM_tblMasterR r
+             WHERE r.SMMRowID = t.SMMRowID AND r.SODRowID = t.SODRowID AND r.MRowID <> IFNULL(MRowID, '')) AS QtyUM1MP,
+           SUM(t.QtyUM1) AS QtyUM1
+      FROM MM_tmpMasterR t JOIN SM_tblMasterItem s ON s.MRowID = t.SMMRowID AND s.SODRowID = t.SODRowID
+      JOIN SM_tblMaster h ON h.MRowID = s.MRowID LEFT JOIN CL_tblItemList c ON c.ItemID = t.ItemID
+     WHERE t.SessionID = SessionID AND t.SMMRowID <> ''
+     GROUP BY h.MasterID, t.SMMRowID, t.SODRowID, t.ItemID, c.ItemName1, t.ColorID, t.SizeID, c.UMID1, s.QtyUM1
+    HAVING SUM(t.QtyUM1) + QtyUM1MP > s.QtyUM1;
 END //
 
 -- The detailed plan's tree of plan MRowID (each level a node; PRowID its parent) and its item lines.

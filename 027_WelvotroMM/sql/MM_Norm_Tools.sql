@@ -188,10 +188,11 @@ BEGIN
 END //
 
 -- The material lines of the Excel sheet MM_tmpNormM that AP_ImportExcel saved as z<OutputName>_MM_tmpNormM (MItemID, MColorID,
--- MSizeID, LossPer, QtyUM1..3, Remark1), with the items' units, as new lines of the version on screen.
+-- MSizeID, LossPer, QtyUM1..3, Remark1), with the items' units, as new lines of the version on screen (the columns of MM_spNormM_Get;
+-- ItemID empty, as on a line typed in).
 CREATE PROCEDURE MM_spNormM_Imp(IN OutputName VARCHAR(100))
 BEGIN
-    SET @MM_sql = CONCAT('SELECT '''' AS RowID, '''' AS MRowID, s.MItemID, IFNULL(c.ItemName1, '''') AS ItemName1, IFNULL(s.MColorID, '''') AS MColorID, ',
+    SET @MM_sql = CONCAT('SELECT '''' AS RowID, '''' AS MRowID, '''' AS ItemID, s.MItemID, IFNULL(c.ItemName1, '''') AS ItemName1, IFNULL(s.MColorID, '''') AS MColorID, ',
         'IFNULL(s.MSizeID, '''') AS MSizeID, '''' AS MVerID, IFNULL(c.UMID1, '''') AS UMID1, IFNULL(c.UMID2, '''') AS UMID2, IFNULL(c.UMID3, '''') AS UMID3, ',
         'IFNULL(s.LossPer, 0) AS LossPer, IFNULL(s.QtyUM1, 0) AS QtyUM1, IFNULL(s.QtyUM2, 0) AS QtyUM2, IFNULL(s.QtyUM3, 0) AS QtyUM3, 0 AS QtyUM, ',
         '0 AS CostUM1, 0 AS CostUM2, 0 AS CostUM3, 0 AS CostAmt, FALSE AS IsWrap, FALSE AS IsFixCost, IFNULL(s.Remark1, '''') AS Remark1, ',

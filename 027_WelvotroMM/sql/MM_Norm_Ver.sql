@@ -45,14 +45,15 @@ SELECT n.MRowID, c.ItemName1, c.ItemGrpID, c.UMID1, c.UMID2, c.UMID3, c.iItem, c
 
 DELIMITER //
 
--- The norms' list: each norm of a product, and each product (iItem 7, 8) with none (MRowID '', iApp 0), filtered by Where.
+-- The norms' list (as N, the alias the copy dialogs' filters name): each norm of a product, and each product (iItem 7, 8) with none
+-- (MRowID '', iApp 0), filtered by Where.
 CREATE PROCEDURE MM_spNorm_Find(IN `Where` TEXT)
 BEGIN
-    SET @MM_sql = CONCAT('SELECT M.* FROM (SELECT v.*, DATE_FORMAT(v.VerDate1, ''%Y/%m'') AS PeriodID FROM MM_vwNorm v ',
+    SET @MM_sql = CONCAT('SELECT N.* FROM (SELECT v.*, DATE_FORMAT(v.VerDate1, ''%Y/%m'') AS PeriodID FROM MM_vwNorm v ',
         'UNION ALL SELECT '''', c.ItemName1, c.ItemGrpID, c.UMID1, c.UMID2, c.UMID3, c.iItem, c.iDecUM1, c.iDecUM2, c.StageID, c.JobID, ',
         'c.IsColor, c.IsSize, c.Factor1, c.Factor3, c.Factor1, c.ItemID, '''', '''', '''', NULL, NULL, 0, '''', '''', '''', 0, '''', NULL, '''' ',
-        'FROM CL_tblItemList c WHERE c.iItem IN (7, 8) AND NOT EXISTS (SELECT 1 FROM MM_tblNorm n WHERE n.FItemID = c.ItemID)) M ',
-        IFNULL(`Where`, ''), ' ORDER BY M.FItemID, M.FColorID, M.FSizeID, M.VerDate1');
+        'FROM CL_tblItemList c WHERE c.iItem IN (7, 8) AND NOT EXISTS (SELECT 1 FROM MM_tblNorm n WHERE n.FItemID = c.ItemID)) N ',
+        IFNULL(`Where`, ''), ' ORDER BY N.FItemID, N.FColorID, N.FSizeID, N.VerDate1');
     PREPARE MM_stmt FROM @MM_sql;
     EXECUTE MM_stmt;
     DEALLOCATE PREPARE MM_stmt;
