@@ -833,6 +833,23 @@ Public Class OMTests
         Assert.Equal("T8OR-9 " & Item & " 30", picker.Text & " " & lines.GetRowCellValue(0, "FItemID") & " " & CDec(lines.GetRowCellValue(0, "QtyUM1")).ToString("0.##"))
     End Sub
 
+    ' OO's product line, its row menu's catalogue (CLI): the item list opens for the line's item.
+    <Fact>
+    Public Sub Order_ProductLinesCatalogueOpensOnTheLinesItem()
+        Clear()
+        Exec("INSERT INTO MM_tblOrder (MRowID, OrderID, OrderDate, ObjectID, BranchID, TransID) VALUES ('T8OO9', 'T8OO-9', CURDATE(), '" & Vendor & "', '" & JS_BranchID & "', 'OO')")
+        Exec("INSERT INTO MM_tblOrderF (RowID, MRowID, FItemID, QtyUM1) VALUES ('T8OO9F', 'T8OO9', '" & Item & "', 5)")
+        Dim screen = Session.Open("OO")
+        Pick(screen, "OrderID", "T8OO-9")
+        Dim lines = Session.Find(Of GridView)(screen, "dgbItemF")
+        Dim hit As New DevExpress.XtraGrid.Views.Grid.ViewInfo.GridHitInfo With {.HitTest = DevExpress.XtraGrid.Views.Grid.ViewInfo.GridHitTest.RowCell, .RowHandle = 0}
+        Dim e As New PopupMenuShowingEventArgs(GridMenuType.Row, New DevExpress.XtraGrid.Menu.GridViewMenu(lines), hit, Point.Empty)
+        Invoke(lines, "RaisePopupMenuShowing", e)
+        e.Menu.Items.Cast(Of DevExpress.Utils.Menu.DXMenuItem).Single(Function(m) "CLI".Equals(m.Tag)).OnClick()
+        Application.DoEvents()
+        Assert.Equal(Item, screen.MdiParent.MdiChildren.OfType(Of CL.CL_frmItemList).Single().MenuAllow.EntryID)
+    End Sub
+
     ' OE on a database with no vendor yet: Add starts a new document, the vendor list empty but with its columns.
     <Fact>
     Public Sub Material_AddsWithNoVendorYet()

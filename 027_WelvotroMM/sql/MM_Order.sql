@@ -212,12 +212,13 @@ BEGIN
     END IF;
 END //
 
--- The product and scrap lines of order MRowID (IsTemp: those staged under the session given as MRowID), with the item's units.
+-- The product and scrap lines of order MRowID (IsTemp: those staged under the session given as MRowID), with the item's units; the
+-- product also as ItemID, which the lines' row menu (CLIPR, CLI) reads.
 -- One table is read at a time (no UNION), so IsScrap keeps its BOOLEAN type for the screen.
 CREATE PROCEDURE MM_spOrderF_Load(IN MRowID VARCHAR(20), IN IsTemp BOOLEAN)
 BEGIN
     SET @MM_id = MRowID;
-    SET @MM_sql = CONCAT('SELECT q.RowID, q.MRowID, q.SOMRowID, q.MPMRowID, q.MRMRowID, q.SODRowID, q.StoreID, q.FItemID, ',
+    SET @MM_sql = CONCAT('SELECT q.RowID, q.MRowID, q.SOMRowID, q.MPMRowID, q.MRMRowID, q.SODRowID, q.StoreID, q.FItemID, q.FItemID AS ItemID, ',
         'IFNULL(c.ItemName1, '''') AS ItemName1, q.FColorID, q.FSizeID, q.AbcID, q.LotID, IFNULL(l.LotNo, '''') AS LotNo, ',
         'IFNULL(c.StageID, '''') AS StageID, c.iItem, IFNULL(c.UMID1, '''') AS UMID1, IFNULL(c.UMID2, '''') AS UMID2, c.iDecUM, c.iDecUM1, ',
         'c.iDecUM2, c.Factor, c.Factor1, q.MarginPer, IFNULL(n.ScrapPer1, 0) AS ScrapPer, q.QtyUM1, q.QtyUM2, q.UMID, q.QtyUM, q.CostOM, ',
