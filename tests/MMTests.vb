@@ -990,6 +990,27 @@ Public Class MMTests
         End Try
     End Sub
 
+    ' MF's and MW's lists for a user who is no administrator (their Except reads the user's right, A, and the document, G or W): the
+    ' user's document is listed, and Thêm starts a new one.
+    <Fact>
+    Public Sub ProductAndStatistic_ListShowADocumentToAUserWhoIsNoAdministrator()
+        Dim values = "('T38D1', 'T38D-1', CURDATE(), '" & JS_BranchID & "', '" & JS_LoginID & "', "
+        Exec("REPLACE INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, BranchID, CreatorID, TransID) VALUES " & values & "'MF')")
+        Exec("REPLACE INTO MM_tblProduct (MRowID) VALUES ('T38D1')")
+        Exec("REPLACE INTO MM_tblStatistic (MRowID, DocumentID, DocumentDate, BranchID, CreatorID, TransID) VALUES " & values & "'MW')")
+        Dim admin = JS_IsAdmin
+        JS_IsAdmin = False
+        Try
+            For Each code In {"MF", "MW"}
+                Dim screen = Session.Open(code), list = Session.Find(Of GridView)(screen, "dgvList")
+                Assert.Contains(Enumerable.Range(0, list.RowCount), Function(i) CStr(list.GetRowCellValue(i, "DocumentID")) = "T38D-1")
+                Assert.Null(Session.Thrown(Sub() Session.Press(Session.Find(Of Control)(screen, "JS_ActionBar1"), "btnAdd")))
+            Next
+        Finally
+            JS_IsAdmin = admin
+        End Try
+    End Sub
+
     ' MR: two requests saved from the screen under automatic numbers: each is saved under the number its screen showed, the second
     ' under the next.
     <Fact>

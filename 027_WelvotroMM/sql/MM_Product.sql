@@ -72,7 +72,8 @@ ALTER TABLE MM_tmpProductF ADD SessionID VARCHAR(20) NOT NULL FIRST, DROP PRIMAR
 DELIMITER //
 
 -- The receipts of the menu (OV: the outsourcing receipts and returns an invoice may bill); the Where uses G (the voucher with its
--- object's name, period and invoice data) and P (its production data; iHadOV 0 none, 1 some, 2 all of its product lines billed).
+-- object's name, period and invoice data), P (its production data; iHadOV 0 none, 1 some, 2 all of its product lines billed) and A
+-- (the right of UserID for the menu TransID in the voucher's branch).
 CREATE PROCEDURE MM_spProduct_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
     SET @MM_sql = CONCAT('SELECT G.*, P.DebtDate, P.DebtAcctID, P.PaymentID, P.VatAcctID, P.ExpAcctID, P.JobID, P.CostID, P.IEModeID, ',
@@ -90,9 +91,11 @@ BEGIN
         'WHERE IF(? = ''OV'', e.TransID IN (''OF'', ''OT''), e.TransID = ?)) G ',
         'JOIN (SELECT p.*, (SELECT IF(COUNT(i.RowID) = 0, 0, IF(COUNT(i.RowID) < COUNT(f.RowID), 1, 2)) FROM MM_tblProductF f ',
         'LEFT JOIN OM_tblInvoiceItem i ON i.RowID = f.RowID WHERE f.MRowID = p.MRowID AND f.IsScrap = 0) AS iHadOV FROM MM_tblProduct p) P ',
-        'ON P.MRowID = G.MRowID ', IFNULL(`Where`, ''), ' ORDER BY G.DocumentDate, G.DocumentID');
+        'ON P.MRowID = G.MRowID ',
+        'LEFT JOIN (SELECT a.BranchID AS aBranchID, a.iSPC FROM AD_tblMenuAllow a WHERE a.UserID = ? AND a.MenuID = ?) A ON A.aBranchID = G.BranchID ',
+        IFNULL(`Where`, ''), ' ORDER BY G.DocumentDate, G.DocumentID');
     PREPARE MM_stmt FROM @MM_sql;
-    EXECUTE MM_stmt USING TransID, TransID;
+    EXECUTE MM_stmt USING TransID, TransID, UserID, TransID;
     DEALLOCATE PREPARE MM_stmt;
 END //
 

@@ -65,19 +65,21 @@ ALTER TABLE MM_tmpStatisticEmp ADD KEY (SessionID);
 
 DELIMITER //
 
--- The documents with their period, names, quantity made and the numbers of the orders their lines record (MOID).
+-- The documents (W) with their period, names, quantity made and the numbers of the orders their lines record (MOID); A is the right
+-- of UserID for the menu TransID in the document's branch.
 CREATE PROCEDURE MM_spStatistic_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
-    SET @MM_sql = CONCAT('SELECT M.* FROM (SELECT s.*, DATE_FORMAT(s.DocumentDate, ''%Y/%m'') AS PeriodID, ',
+    SET @MM_sql = CONCAT('SELECT W.* FROM (SELECT s.*, DATE_FORMAT(s.DocumentDate, ''%Y/%m'') AS PeriodID, ',
         'IFNULL(c.ObjectName1, '''') AS ObjectName1, IFNULL(e.MachineName1, '''') AS MachineName1, ',
         '(SELECT IFNULL(SUM(i.QtyUM1), 0) FROM MM_tblStatisticItem i WHERE i.MRowID = s.MRowID AND i.IsScrap = 0) AS QtyUM1, ',
         '(SELECT IFNULL(GROUP_CONCAT(DISTINCT o.OrderID ORDER BY o.OrderID SEPARATOR '', ''), '''') FROM MM_tblStatisticItem i ',
         'JOIN MM_tblOrder o ON o.MRowID = i.MOMRowID WHERE i.MRowID = s.MRowID) AS MOID ',
         'FROM MM_tblStatistic s LEFT JOIN CL_tblObjectList c ON c.ObjectID = s.ObjectID ',
-        'LEFT JOIN EM_tblMachine e ON e.MachineID = s.MachineID) M ',
-        IFNULL(`Where`, ''), ' ORDER BY M.DocumentDate, M.DocumentID');
+        'LEFT JOIN EM_tblMachine e ON e.MachineID = s.MachineID) W ',
+        'LEFT JOIN (SELECT a.BranchID AS aBranchID, a.iSPC FROM AD_tblMenuAllow a WHERE a.UserID = ? AND a.MenuID = ?) A ON A.aBranchID = W.BranchID ',
+        IFNULL(`Where`, ''), ' ORDER BY W.DocumentDate, W.DocumentID');
     PREPARE MM_stmt FROM @MM_sql;
-    EXECUTE MM_stmt;
+    EXECUTE MM_stmt USING UserID, TransID;
     DEALLOCATE PREPARE MM_stmt;
 END //
 
