@@ -2,8 +2,8 @@
 
 ' PM's screens opened from the menu: the purchase receipt (PI) and return (PT) saved with their lines and reopened, their stock
 ' lines, the invoice (PV) that bills a receipt's lines, the order (PO), request (PR) and price comparison (PC) saved and reopened, the
-' lines that plans and sales orders' materials offer, the header pickers that bring a source's lines in, the order's line tools, and the
-' report screens' layouts.
+' lines that plans and sales orders' materials offer, the header pickers that bring a source's lines in, the order's line tools, its
+' progress and dashboard tile, the request lines' plan numbers, and the report screens' layouts.
 <Collection("Program")>
 Public Class PMTests
     Private Const Vendor = "T9MV", Item = "T9PMI", Store = "T9PMK"
@@ -95,7 +95,7 @@ Public Class PMTests
     End Sub
 
     ' Clicks the screen's own button of that name (one in its tools flyout), as the user does.
-    Private Shared Sub Click(screen As Form, name As String)
+    Private Shared Sub Click(screen As Control, name As String)
         Dim button = Session.Find(Of Control)(screen, name)
         Assert.True(button.Enabled, name & " is disabled")
         GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(button, {EventArgs.Empty})
@@ -493,6 +493,45 @@ Public Class PMTests
             Select(Function(i) lines.GetRowCellValue(i, "ItemID") & " " & CDec(lines.GetRowCellValue(i, "QtyUM")).ToString("0")).ToArray())
     End Sub
 
+    ' A receipt of 1 of the order's 4 fills the order's bar to 25, and on Sửa its date, branch, vendor, debt object, currency and parent
+    ' flag stay locked.
+    <Fact>
+    Public Sub Order_AReceiptFillsItsBarAndLocksItsHeaderOnEdit()
+        Clear()
+        Exec("DELETE i, o FROM PM_tblOrder o LEFT JOIN PM_tblOrderItem i ON i.MRowID = o.MRowID WHERE o.ObjectID = '" & Vendor & "'")
+        SavedEntry("PO", "slkObjectID=" & Vendor, "slkDebtObjID=" & Vendor, "slkStaffID=" & Vendor, "cmbPaymentID=T9MT", "txtMemo1=Đặt thử",
+                   "ItemID=" & Item, "StoreID=" & Store, "UMID=KG", "VatID=T9M10", "QtyUM=4", "CostUM=15000")
+        SavedDoc("PI", 1D, 15000D, Rows("SELECT i.RowID FROM PM_tblOrderItem i JOIN PM_tblOrder o ON o.MRowID = i.MRowID WHERE o.ObjectID = '" & Vendor & "'").Single())
+        Dim reopened = Session.Open("PO")
+        Pick(reopened, "ObjectID", Vendor)
+        Assert.Equal(25D, CDec(Session.Find(Of DevExpress.XtraEditors.ProgressBarControl)(reopened, "prgPO").EditValue))
+        Session.Press(reopened, "btnEdit")
+        For Each box In {"cldOrderDate", "cmbBranchID", "slkObjectID", "slkDebtObjID", "cmbOrglID", "chkIsParent"}
+            Assert.False(Session.Find(Of Control)(reopened, box).Enabled, box)
+        Next
+    End Sub
+    ' The dashboard's PO tile counts the user's new order as awaiting approval, and its click lists the orders it counts.
+    <Fact>
+    Public Sub OrderTile_CountsTheOrderAwaitingApprovalAndItsClickListsThem()
+        Clear()
+        Exec("DELETE i, o FROM PM_tblOrder o LEFT JOIN PM_tblOrderItem i ON i.MRowID = o.MRowID WHERE o.ObjectID = '" & Vendor & "'")
+        Dim screen = SavedEntry("PO", "slkObjectID=" & Vendor, "slkDebtObjID=" & Vendor, "slkStaffID=" & Vendor, "cmbPaymentID=T9MT", "txtMemo1=Đặt thử",
+                                "ItemID=" & Item, "StoreID=" & Store, "UMID=KG", "VatID=T9M10", "QtyUM=4", "CostUM=15000")
+        Dim dashboard = screen.MdiParent.MdiChildren.OfType(Of Welvotro.AD.AD_frmDashboard).Single()
+        Dim tile = Session.Find(Of Welvotro.AD.AD_ucOrderPO)(dashboard, "AD_ucOrderPO")
+        Dim before = CInt(Session.Find(Of Control)(tile, "lblColor2").Text)
+        tile.DataLoad()
+        Assert.Equal(before + 1, CInt(Session.Find(Of Control)(tile, "lblColor2").Text))
+        ' With the order screen closed, the tile's click opens it on the orders that the tile counts.
+        Dim main = screen.MdiParent
+        screen.Close()
+        Click(tile, "lblColor2")
+        Application.DoEvents()
+        Dim list = Session.Find(Of GridView)(main.MdiChildren.OfType(Of Welvotro.PM.PM_frmOrder).Single(), "dgvList")
+        Assert.Equal(before + 1, list.RowCount)
+        Assert.Contains(Vendor, Enumerable.Range(0, list.RowCount).Select(Function(i) CStr(list.GetRowCellValue(i, "ObjectID"))))
+    End Sub
+
     ' A request entered on its screen saves its line under the next number and reopens in the list.
     <Fact>
     Public Sub Request_SavesItsLineAndReopens()
@@ -507,6 +546,20 @@ Public Class PMTests
         ' Printed as the request with its stock, its line goes to the preview.
         Assert.Contains("Hàng nhập thử", Print(reopened, "PR2", "FRPMPR201"))
         Assert.Equal({Item & " 7"}, Rows("SELECT CONCAT(ItemID, ' ', ROUND(QtyUM1)) FROM `z" & JS_OutputName & "_PM_tmpRequest`"))
+    End Sub
+    ' A request's lines made from an MP and an IP plan show each plan's number in its column.
+    <Fact>
+    Public Sub Request_LinesShowThePlanEachCameFrom()
+        Clear()
+        Exec("REPLACE INTO MM_tblMaster (MRowID, MasterID) VALUES ('T9MRP', 'T9M-MP1')")
+        Exec("REPLACE INTO IM_tblMaster (MRowID, MasterID) VALUES ('T9MRI', 'T9M-IP1')")
+        Exec("REPLACE INTO PM_tblRequest (MRowID, RequestID, RequestDate, DepartID, StaffID, TransID) VALUES ('T9MPP', 'T9MPP', CURDATE(), '" & Vendor & "', '" & Vendor & "', 'PR')")
+        Exec("REPLACE INTO PM_tblRequestItem (RowID, MRowID, MPMRowID, IPMRowID, ItemID, QtyUM1, iRow) VALUES ('T9MPP1', 'T9MPP', 'T9MRP', '', '" & Item & "', 1, 1), ('T9MPP2', 'T9MPP', '', 'T9MRI', '" & Item & "', 1, 2)")
+        Dim reopened = Session.Open("PR")
+        Pick(reopened, "MRowID", "T9MPP")
+        Dim lines = Session.Find(Of GridView)(reopened, "dgbItem")
+        Assert.True(lines.Columns("MPID").Visible AndAlso lines.Columns("IPID").Visible)
+        Assert.Equal({"T9M-MP1 ", " T9M-IP1"}, Enumerable.Range(0, 2).Select(Function(i) lines.GetRowCellValue(i, "MPID") & " " & lines.GetRowCellValue(i, "IPID")).ToArray())
     End Sub
     ' A price comparison takes the line of the request whose number is typed, its quantity worked out in the item's other units, saves it
     ' with the vendor's quote, and reopens in the list.

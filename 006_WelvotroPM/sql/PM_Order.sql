@@ -27,7 +27,6 @@ CREATE TABLE PM_tblOrder (
     IsOSS       BOOLEAN          NOT NULL DEFAULT 0,
     iApp        TINYINT UNSIGNED NOT NULL DEFAULT 3,
     iClosed     TINYINT UNSIGNED NOT NULL DEFAULT 0,
-    iColor      TINYINT UNSIGNED NOT NULL DEFAULT 0,
     BankRowID   VARCHAR(50)      NOT NULL DEFAULT '',
     CreatorID   VARCHAR(20)      NOT NULL DEFAULT '',
     CreatedDate DATETIME         NOT NULL DEFAULT CURRENT_TIMESTAMP,
@@ -90,12 +89,33 @@ ALTER TABLE PM_tmpOrderItem ADD SessionID VARCHAR(20) NOT NULL FIRST, ADD IsDel 
 
 DELIMITER //
 
+-- How far the order is received (PO's bar prgPO, the locks on its edit, the approval's withdraw rule through AP_tblEntryMap.ProgrFn):
+-- the QtyUM1 that receipts (PI) take of each line, up to the line's own, in percent of the lines' QtyUM1.
+CREATE FUNCTION PM_fnOrderProgr(MRowID VARCHAR(20)) RETURNS DECIMAL(18,2) READS SQL DATA
+BEGIN
+    RETURN (SELECT IFNULL(100 * SUM(LEAST(d.QtyUM1, IFNULL(x.QtyRec, 0))) / NULLIF(SUM(d.QtyUM1), 0), 0)
+              FROM PM_tblOrderItem d
+              LEFT JOIN (SELECT r.PODRowID, SUM(r.QtyUM1) AS QtyRec FROM PM_tblReceiveItem r JOIN GA_tblEntry e ON e.MRowID = r.MRowID
+                          WHERE e.TransID = 'PI' AND r.PODRowID <> '' GROUP BY r.PODRowID) x ON x.PODRowID = d.RowID
+             WHERE d.MRowID = MRowID);
+END //
+
+-- The order's state as the list colours it and the dashboard's tile counts it (iColor): closed 0; 2 awaiting approval; of the approved,
+-- by its lines' first delivery date, 3 not yet due, 4 due today, 5 overdue.
+CREATE FUNCTION PM_fnOrderColor(MRowID VARCHAR(20)) RETURNS TINYINT READS SQL DATA
+BEGIN
+    RETURN (SELECT CASE WHEN o.iClosed <> 0 THEN 0 WHEN o.iApp < 3 THEN 2 WHEN MIN(d.DevDate) > CURDATE() THEN 3
+                        WHEN MIN(d.DevDate) = CURDATE() THEN 4 WHEN MIN(d.DevDate) < CURDATE() THEN 5 ELSE 0 END
+              FROM PM_tblOrder o LEFT JOIN PM_tblOrderItem d ON d.MRowID = o.MRowID WHERE o.MRowID = MRowID GROUP BY o.MRowID, o.iClosed, o.iApp);
+END //
+
 -- The orders of TransID (all of them for the document that picks from them) that Where (alias P = the order) selects, with the fields the header binds and the lines' totals.
 CREATE PROCEDURE PM_spOrder_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
     SET @PM_TransID = TransID;
     SET @PM_sql = CONCAT('SELECT P.* FROM (SELECT o.*, DATE_FORMAT(o.OrderDate, ''%Y/%m'') AS PeriodID, ',
-        'o.OrderID AS DocumentID, o.OrderDate AS DocumentDate, IFNULL(c.ObjectName1, '''') AS ObjectName1, 0 AS ProgrPO, ',
+        'o.OrderID AS DocumentID, o.OrderDate AS DocumentDate, IFNULL(c.ObjectName1, '''') AS ObjectName1, PM_fnOrderProgr(o.MRowID) AS ProgrPO, ',
+        'PM_fnOrderColor(o.MRowID) AS iColor, ',
         '(SELECT IFNULL(SUM(d.OrglAmt), 0) FROM PM_tblOrderItem d WHERE d.MRowID = o.MRowID) AS OrglAmt, ',
         '(SELECT IFNULL(SUM(d.BaseAmt), 0) FROM PM_tblOrderItem d WHERE d.MRowID = o.MRowID) AS BaseAmt ',
         'FROM PM_tblOrder o LEFT JOIN CL_tblObjectList c ON c.ObjectID = o.ObjectID ',

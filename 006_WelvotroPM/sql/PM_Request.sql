@@ -84,6 +84,29 @@ CREATE TABLE PM_tmpRequestItem (
 
 DELIMITER //
 
+-- How far the request is ordered (PR's bar prgPO; the approval's withdraw rule through AP_tblEntryMap.ProgrFn): the QtyUM1 that
+-- order lines (PO) take of each line, up to the line's own, in percent of the lines' QtyUM1.
+CREATE FUNCTION PM_fnRequestProgr(MRowID VARCHAR(20)) RETURNS DECIMAL(18,2) READS SQL DATA
+BEGIN
+    RETURN (SELECT IFNULL(100 * SUM(LEAST(i.QtyUM1, IFNULL(x.QtyPO, 0))) / NULLIF(SUM(i.QtyUM1), 0), 0)
+              FROM PM_tblRequestItem i
+              LEFT JOIN (SELECT o.PRDRowID, SUM(o.QtyUM1) AS QtyPO FROM PM_tblOrderItem o WHERE o.PRDRowID <> '' GROUP BY o.PRDRowID) x
+                ON x.PRDRowID = i.RowID
+             WHERE i.MRowID = MRowID);
+END //
+
+-- How far the request is received (PR's bar prgPR): the QtyUM1 that receipts (PI) take of the order lines made from each line, up to
+-- the line's own, in percent of the lines' QtyUM1.
+CREATE FUNCTION PM_fnRequestRecv(MRowID VARCHAR(20)) RETURNS DECIMAL(18,2) READS SQL DATA
+BEGIN
+    RETURN (SELECT IFNULL(100 * SUM(LEAST(i.QtyUM1, IFNULL(x.QtyRec, 0))) / NULLIF(SUM(i.QtyUM1), 0), 0)
+              FROM PM_tblRequestItem i
+              LEFT JOIN (SELECT o.PRDRowID, SUM(r.QtyUM1) AS QtyRec FROM PM_tblOrderItem o JOIN PM_tblReceiveItem r ON r.PODRowID = o.RowID
+                           JOIN GA_tblEntry e ON e.MRowID = r.MRowID WHERE o.PRDRowID <> '' AND e.TransID = 'PI' GROUP BY o.PRDRowID) x
+                ON x.PRDRowID = i.RowID
+             WHERE i.MRowID = MRowID);
+END //
+
 -- The requests of TransID (all of them for the order or comparison that picks from them) that Where (alias P = request) selects.
 CREATE PROCEDURE PM_spRequest_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
@@ -93,7 +116,7 @@ BEGIN
         'P.StaffID, S.ObjectName1 AS StaffName, P.ProjID, P.BranchID, P.TransID, P.DevRequirer, P.DevShipper, P.DevReceiver, ',
         'P.DevDriver, P.DevAddr, P.DevTel, P.DevMobile, P.IsOSS, P.iApp, P.iClosed, P.iColor, P.CreatorID, P.CreatedDate, ',
         '(SELECT IFNULL(SUM(I.QtyUM1), 0) FROM PM_tblRequestItem I WHERE I.MRowID = P.MRowID) AS QtyUM1, ',
-        '0 AS ProgrPO, 0 AS ProgrPR ',
+        'PM_fnRequestProgr(P.MRowID) AS ProgrPO, PM_fnRequestRecv(P.MRowID) AS ProgrPR ',
         'FROM PM_tblRequest P LEFT JOIN CL_tblObjectList D ON D.ObjectID = P.DepartID LEFT JOIN CL_tblObjectList S ON S.ObjectID = P.StaffID ',
         IF(w = '', 'WHERE ', CONCAT(IF(UPPER(LEFT(w, 5)) = 'WHERE', w, CONCAT('WHERE ', w)), ' AND ')),
         '(P.TransID = ? OR ? NOT IN (SELECT X.TransID FROM PM_tblRequest X)) ORDER BY P.RequestDate, P.RequestID');

@@ -1,7 +1,8 @@
 -- The purchase order's (PO, PM_frmOrder) document map (numbering, entry panel, re-object, debt posting) and grid layouts: the list
 -- PO (PM_spOrder_Find), the lines POI and their taxes and dates POX (both bound to PM_spOrderItem_Load), the lines over the limits
--- POLMT (PM_spOrderItem_Limit); combos (ColEditor 6) and lookups (10) where the screen loads a CL list; its find bar PO.
-INSERT INTO AP_tblEntryMap (TransID, TblName, IDName, DateName) VALUES ('PO', 'PM_tblOrder', 'OrderID', 'OrderDate');
+-- POLMT (PM_spOrderItem_Limit); combos (ColEditor 6) and lookups (10) where the screen loads a CL list; its find bar PO (iColor:
+-- the dashboard tile's click). Its progress (AP_spEntryBar_Get) is PM_fnOrderProgr.
+INSERT INTO AP_tblEntryMap (TransID, TblName, IDName, DateName, ProgrFn) VALUES ('PO', 'PM_tblOrder', 'OrderID', 'OrderDate', 'PM_fnOrderProgr');
 INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly, IsCount, IsFilterRow, IsGroupPanel, IsShowFooter) VALUES
 ('PO', N'Đơn đặt hàng mua', 1, 0, 1, 0, 1), ('POI', N'Đơn đặt hàng mua: mặt hàng', 0, 0, 0, 0, 1),
 ('POX', N'Đơn đặt hàng mua: thuế, ngày giao', 0, 0, 0, 0, 1), ('POLMT', N'Đơn đặt hàng mua: ngoài giới hạn', 1, 0, 0, 0, 0);
@@ -36,7 +37,8 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('POLMT', 'UMID', 'UMID', N'Đvt', 60, 4, 0, '', 2, 0, 0, 1), ('POLMT', 'QtyUM', 'QtyUM', N'Số lượng', 90, 2, 0, 'Q', 3, 0, 0, 1);
 INSERT INTO AP_tblFindBar (FindID, DataFind, DataField, DataType, DataCaption1, DataCaption2, DataFunc, iRow) VALUES
 ('PO', 'PeriodID', 'PeriodID', 4, N'Kỳ', 'Period', 'Like', 1), ('PO', 'OrderID', 'OrderID', 4, N'Số đơn hàng', 'Number', 'Like', 2),
-('PO', 'ObjectID', 'ObjectID', 4, N'Nhà cung cấp', 'Vendor', 'Like', 3), ('PO', 'iClosed', 'iClosed', 1, N'Đã đóng', 'Closed', '=', 4);
+('PO', 'ObjectID', 'ObjectID', 4, N'Nhà cung cấp', 'Vendor', 'Like', 3), ('PO', 'iClosed', 'iClosed', 1, N'Đã đóng', 'Closed', '=', 4),
+('PO', 'iColor', 'iColor', 1, N'Màu trạng thái', 'Color', '=', 5);
 -- The tools of the order's and the request's lines (POT, PRT: PM_frmOrderTools, PM_frmRequestTools on PM_spOrderTools_Load,
 -- PM_spRequestTools_Load), the tool a lookup of the items.
 INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly, IsCount, IsFilterRow, IsGroupPanel, IsShowFooter) VALUES

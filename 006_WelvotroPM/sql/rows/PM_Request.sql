@@ -1,5 +1,7 @@
 -- The purchase request's (PR, PM_frmRequest) grid layouts: the list PR (PM_spRequest_Find) and the lines PRI (PM_spRequestItem_Load),
--- combos (ColEditor 6) and lookups (10) where the screen loads a CL list; its find bar PR.
+-- combos (ColEditor 6) and lookups (10) where the screen loads a CL list; its find bar PR. Its progress (AP_spEntryBar_Get) is
+-- PM_fnRequestProgr.
+UPDATE AP_tblEntryMap m SET m.ProgrFn = 'PM_fnRequestProgr' WHERE m.TransID = 'PR';
 INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly, IsCount, IsFilterRow, IsGroupPanel, IsShowFooter) VALUES
 ('PR', N'Yêu cầu mua hàng', 1, 0, 1, 0, 1), ('PRI', N'Yêu cầu mua hàng: mặt hàng', 0, 0, 0, 0, 1);
 INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, ColType, ColEditor, ColFormat, ColIndex, IsSum, IsAllowEdit, IsVisible) VALUES
@@ -16,8 +18,9 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('PRI', 'UMID3', 'UMID3', N'Đvt 3', 50, 4, 0, '', 10, 0, 0, 0), ('PRI', 'QtyUM3', 'QtyUM3', N'SL Đvt 3', 90, 2, 2, 'Q', 11, 1, 1, 0),
 ('PRI', 'DevDate', 'DevDate', N'Ngày cần hàng', 80, 3, 3, '', 12, 0, 1, 1), ('PRI', 'CostUM1', 'CostUM1', N'Đơn giá', 100, 2, 2, 'U', 13, 0, 1, 0),
 ('PRI', 'CostAmt', 'CostAmt', N'Thành tiền', 110, 2, 2, 'B', 14, 1, 1, 0), ('PRI', 'SOID', 'SOID', N'Đơn hàng bán', 100, 4, 7, '', 15, 0, 0, 1),
-('PRI', 'SignalID', 'SignalID', N'Tín hiệu', 60, 4, 6, '', 16, 0, 1, 1), ('PRI', 'Remark1', 'Remark1', N'Ghi chú', 150, 4, 0, '', 17, 0, 1, 1),
-('PRI', 'Remark2', 'Remark2', N'Ghi chú 2', 150, 4, 0, '', 18, 0, 1, 0);
+('PRI', 'MPID', 'MPID', N'Kế hoạch triển khai', 100, 4, 0, '', 16, 0, 0, 1), ('PRI', 'IPID', 'IPID', N'Kế hoạch vật tư', 100, 4, 0, '', 17, 0, 0, 1),
+('PRI', 'SignalID', 'SignalID', N'Tín hiệu', 60, 4, 6, '', 18, 0, 1, 1), ('PRI', 'Remark1', 'Remark1', N'Ghi chú', 150, 4, 0, '', 19, 0, 1, 1),
+('PRI', 'Remark2', 'Remark2', N'Ghi chú 2', 150, 4, 0, '', 20, 0, 1, 0);
 INSERT INTO AP_tblFindBar (FindID, DataFind, DataField, DataType, DataCaption1, DataCaption2, DataFunc, iRow) VALUES
 ('PR', 'RequestID', 'RequestID', 4, N'Số yêu cầu', 'Number', 'Like', 1), ('PR', 'RequestDate', 'RequestDate', 3, N'Ngày', 'Date', '=', 2),
 ('PR', 'iClosed', 'iClosed', 1, N'Đã đóng', 'Closed', '=', 3);
