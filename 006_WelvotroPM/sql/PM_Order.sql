@@ -109,13 +109,14 @@ BEGIN
               FROM PM_tblOrder o LEFT JOIN PM_tblOrderItem d ON d.MRowID = o.MRowID WHERE o.MRowID = MRowID GROUP BY o.MRowID, o.iClosed, o.iApp);
 END //
 
--- The orders of TransID (all of them for the document that picks from them) that Where (alias P = the order) selects, with the fields the header binds and the lines' totals.
+-- The orders of TransID (all of them for the document that picks from them) that Where (alias P = the order) selects, with the fields the header binds and the lines' totals;
+-- iColor, on UserID's own orders, what the dashboard's tile counts, as SO's list.
 CREATE PROCEDURE PM_spOrder_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
-    SET @PM_TransID = TransID;
+    SET @PM_TransID = TransID, @PM_user = IFNULL(UserID, '');
     SET @PM_sql = CONCAT('SELECT P.* FROM (SELECT o.*, DATE_FORMAT(o.OrderDate, ''%Y/%m'') AS PeriodID, ',
         'o.OrderID AS DocumentID, o.OrderDate AS DocumentDate, IFNULL(c.ObjectName1, '''') AS ObjectName1, PM_fnOrderProgr(o.MRowID) AS ProgrPO, ',
-        'PM_fnOrderColor(o.MRowID) AS iColor, ',
+        'IF(o.CreatorID = @PM_user, PM_fnOrderColor(o.MRowID), 0) AS iColor, ',
         '(SELECT IFNULL(SUM(d.OrglAmt), 0) FROM PM_tblOrderItem d WHERE d.MRowID = o.MRowID) AS OrglAmt, ',
         '(SELECT IFNULL(SUM(d.BaseAmt), 0) FROM PM_tblOrderItem d WHERE d.MRowID = o.MRowID) AS BaseAmt ',
         'FROM PM_tblOrder o LEFT JOIN CL_tblObjectList c ON c.ObjectID = o.ObjectID ',
