@@ -147,11 +147,20 @@ BEGIN
     RETURN IF(IFNULL(vQty, 0) = 0, 0, LEAST(100, GREATEST(0, ROUND(vDone * 100 / vQty, 2))));
 END //
 
+-- An order's state as the list colours it and the dashboard's tile counts it (SM_spOrder_DBA): 0 closed, 2 awaiting approval (iApp
+-- below 3), and of the approved ones by their ship date 3 not yet due, 4 due today, 5 overdue; else 0.
+CREATE FUNCTION SM_fnOrderColor(MRowID VARCHAR(20)) RETURNS TINYINT
+    READS SQL DATA
+BEGIN
+    RETURN (SELECT CASE WHEN o.iClosed <> 0 THEN 0 WHEN o.iApp < 3 THEN 2 WHEN DATE(o.DevDateShip) > CURDATE() THEN 3
+                        WHEN DATE(o.DevDateShip) = CURDATE() THEN 4 WHEN DATE(o.DevDateShip) < CURDATE() THEN 5 ELSE 0 END
+              FROM SM_tblOrder o WHERE o.MRowID = MRowID);
+END //
+
 -- The order list of SM_frmOrder (alias S in the screen's Where), with the fields its header binds and its lines' totals (number and
 -- date also as DocumentID/DocumentDate, which IM's pickers read): the orders of TransID; a picker passing another kind (SI's, ST's,
 -- the master plan's) gets every order. ProgrSO is SM_fnOrderProgr; ProgrMP the share of the lines' base quantity that production's
--- master plans took (MM_tblMasterR by SODRowID). iColor is what the dashboard's tile counts (SM_spOrder_DBA): of UserID's open orders,
--- 2 awaiting approval (iApp below 3), and of the approved ones by their ship date 3 not yet due, 4 due today, 5 overdue; else 0.
+-- master plans took (MM_tblMasterR by SODRowID). iColor, on UserID's own orders, is SM_fnOrderColor, what the dashboard's tile counts.
 CREATE PROCEDURE SM_spOrder_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
     SET @SM_sql = CONCAT('SELECT S.* FROM (SELECT o.*, DATE_FORMAT(o.OrderDate, ''%Y/%m'') AS PeriodID, o.OrderID AS DocumentID, o.OrderDate AS DocumentDate, ',
@@ -160,8 +169,7 @@ BEGIN
         'SM_fnOrderProgr(o.MRowID) AS ProgrSO, ',
         'IFNULL(LEAST(100, ROUND((SELECT SUM(r.QtyUM1) FROM MM_tblMasterR r JOIN SM_tblOrderItem d ON d.RowID = r.SODRowID WHERE d.MRowID = o.MRowID) * 100 / ',
         '(SELECT NULLIF(SUM(d.QtyUM1), 0) FROM SM_tblOrderItem d WHERE d.MRowID = o.MRowID), 2)), 0) AS ProgrMP, ',
-        'CASE WHEN o.iClosed <> 0 OR o.CreatorID <> ? THEN 0 WHEN o.iApp < 3 THEN 2 WHEN DATE(o.DevDateShip) > CURDATE() THEN 3 ',
-        'WHEN DATE(o.DevDateShip) = CURDATE() THEN 4 WHEN DATE(o.DevDateShip) < CURDATE() THEN 5 ELSE 0 END AS iColor, ',
+        'IF(o.CreatorID = ?, SM_fnOrderColor(o.MRowID), 0) AS iColor, ',
         '(SELECT IFNULL(SUM(d.OrglAmt), 0) FROM SM_tblOrderItem d WHERE d.MRowID = o.MRowID) AS OrglAmt, ',
         '(SELECT IFNULL(SUM(d.BaseAmt), 0) FROM SM_tblOrderItem d WHERE d.MRowID = o.MRowID) AS BaseAmt ',
         'FROM SM_tblOrder o LEFT JOIN CL_tblObjectList c ON c.ObjectID = o.ObjectID ',
