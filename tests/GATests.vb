@@ -67,6 +67,34 @@ Public Class GATests
         screen.Close()
     End Sub
 
+    ' F3 in a GJ line's account cell: the account picked in the dialog (CL_cmbAccountList.ShowFind) lands in the cell and saves with the line.
+    <Fact>
+    Public Sub Journal_AccountPickedByF3InALineCell_SavesWithTheLine()
+        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('TGF3', 'Tài khoản F3', 9)")
+        JS_dtAcct = Nothing
+        Dim screen = Session.Open("GJ")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "txtMemo1", "F3 thử")
+        Session.Find(Of JS_GridControl)(screen, "dgcDetail").SetFocus()
+        Dim lines = Session.Find(Of JS_GridView)(screen, "dgvDetail")
+        lines.FocusedColumn = lines.Columns("AccountID")
+        lines.ShowEditor()
+        Application.DoEvents()
+        Dim cell = Session.Find(Of Control)(screen, "dgcDetail").Controls(0).Controls.OfType(Of DevExpress.XtraEditors.LookUpEdit).Single(Function(b) b.Visible)
+        OnDialog(Of AP_frmPrintListed)(Sub(f)
+                                           Session.Find(Of JS_FindBar)(f, "JS_FindBar1").Find()
+                                           Dim list = Session.Find(Of GridView)(f, "dgvList")
+                                           list.FocusedRowHandle = Enumerable.Range(0, list.RowCount).Single(Function(i) "TGF3".Equals(list.GetRowCellValue(i, "PrintID")))
+                                           Session.Press(f, "btnSave")
+                                       End Sub, Sub() GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(cell, {New KeyEventArgs(Keys.F3)}))
+        lines.CloseEditor()
+        lines.SetRowCellValue(0, "Debit", 100)
+        lines.SetRowCellValue(1, "AccountID", "TGF3")
+        lines.SetRowCellValue(1, "Credit", 100)
+        Save(screen)
+        Assert.Equal({"TGF3"}, Rows("SELECT d.AccountID FROM GA_tblEntryDetail d JOIN GA_tblEntry e ON e.MRowID = d.MRowID WHERE e.Memo1 = 'F3 thử' AND d.Debit = 100"))
+    End Sub
+
     ' GJ for a user who is no administrator, with iSPC 2 on GJ (A in the list's Except, the user's own right): their entry is found,
     ' another user's is not.
     <Fact>

@@ -170,6 +170,8 @@ Namespace DevExpress.XtraSplashScreen
             _form.Close()
             _form.Dispose()
             _form = Nothing
+            ' A dialog shown meanwhile keeps the focus: activating its owner would take it from the dialog and close the editor that opened it.
+            If Application.OpenForms.Cast(Of Form)().Any(Function(x) x.Modal AndAlso x.Visible) Then Return
             If (ActivateParentOnWaitFormClosing OrElse ActivateParentOnSplashFormClosing) AndAlso ParentForm IsNot Nothing AndAlso Not ParentForm.IsDisposed Then ParentForm.Activate()
         End Sub
         Public Sub SetWaitFormCaption(caption As String)
