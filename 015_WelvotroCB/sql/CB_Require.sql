@@ -63,16 +63,35 @@ CREATE TABLE CB_tblRequireDetail (
 
 DELIMITER //
 
--- The list of one menu (DP or DR); the find bar's Where uses R (the request) and A (the user's right on the menu for its branch). ProcPer: the
--- percent of the request that the vouchers taking it over (their lines carrying its PRMRowID) have paid or collected.
+-- How far request MRowID is paid or collected (the list's ProcPer and bar prgProcPer; AP_tblEntryMap's ProgrFn for the approval's
+-- withdraw rule): the percent of its amount that the vouchers taking it over (their lines carrying its PRMRowID) have paid or collected.
+CREATE FUNCTION CB_fnRequireProgr(MRowID VARCHAR(20)) RETURNS DECIMAL(18,2)
+    READS SQL DATA
+BEGIN
+    RETURN (SELECT IF(q.BaseAmt = 0, 0, ROUND(100 * IFNULL((SELECT SUM(d.Debit + d.Credit) FROM GA_tblEntryDetail d
+                       WHERE d.PRMRowID = q.MRowID AND d.PRDRowID <> '' AND d.SessionID = ''), 0) / q.BaseAmt))
+              FROM CB_tblRequire q WHERE q.MRowID = MRowID);
+END //
+
+-- A request's state as the list colours it, as SO's (SM_fnOrderColor): 0 closed, 2 awaiting approval (iApp below 3), and of the
+-- approved ones by the date it is required 3 not yet due, 4 due today, 5 overdue; else 0.
+CREATE FUNCTION CB_fnRequireColor(MRowID VARCHAR(20)) RETURNS TINYINT
+    READS SQL DATA
+BEGIN
+    RETURN (SELECT CASE WHEN q.iClosed <> 0 THEN 0 WHEN q.iApp < 3 THEN 2 WHEN q.RequireDate > CURDATE() THEN 3
+                        WHEN q.RequireDate = CURDATE() THEN 4 WHEN q.RequireDate < CURDATE() THEN 5 ELSE 0 END
+              FROM CB_tblRequire q WHERE q.MRowID = MRowID);
+END //
+
+-- The list of one menu (DP or DR); the find bar's Where uses R (the request) and A (the user's right on the menu for its branch). ProcPer
+-- is CB_fnRequireProgr, iColor CB_fnRequireColor.
 CREATE PROCEDURE CB_spRequire_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
     SET @CB_sql = CONCAT('SELECT R.* FROM (SELECT q.MRowID, q.DocumentID, q.DocumentDate, q.RequireDate, ',
         'DATE_FORMAT(q.DocumentDate, ''%Y/%m'') AS PeriodID, q.Memo1, q.Memo2, q.ObjectID, IFNULL(o.ObjectName1, '''') AS ObjectName1, ',
         'q.BranchID, q.TransID, q.OrglID, q.OrglRate, q.PRTypeID, IFNULL(t.PRTypeName1, '''') AS PRTypeName1, q.ProjID, q.Payer, ',
         'q.OrglAmt, q.BaseAmt, q.DocAttach, q.BankRowID, IFNULL(b.BankNo, '''') AS BankNo, IFNULL(b.BankName, '''') AS BankName, ',
-        'q.iApp, q.iClosed, 0 AS iColor, 0 AS Inherited, IF(q.BaseAmt = 0, 0, ROUND(100 * IFNULL((SELECT SUM(d.Debit + d.Credit) ',
-        'FROM GA_tblEntryDetail d WHERE d.PRMRowID = q.MRowID AND d.PRDRowID <> '''' AND d.SessionID = ''''), 0) / q.BaseAmt)) AS ProcPer, ',
+        'q.iApp, q.iClosed, CB_fnRequireColor(q.MRowID) AS iColor, 0 AS Inherited, CB_fnRequireProgr(q.MRowID) AS ProcPer, ',
         'q.CreatorID, q.CreatedDate ',
         'FROM CB_tblRequire q LEFT JOIN CL_tblObjectList o ON o.ObjectID = q.ObjectID ',
         'LEFT JOIN CL_tblPRTypeList t ON t.PRTypeID = q.PRTypeID LEFT JOIN CL_tblObjectBank b ON b.MRowID = q.BankRowID) R ',
@@ -132,13 +151,15 @@ BEGIN
     UPDATE CB_tblRequire q SET q.BankRowID = IFNULL(BankRowID, '') WHERE q.MRowID = MRowID;
 END //
 
--- The lines of a request, or (IsTemp) the lines staged under the session given as MRowID.
+-- The lines of a request, or (IsTemp) the lines staged under the session given as MRowID. iLocked 2 (no edit, no delete on the
+-- screen, whose grids let 1 go): a line that a voucher took over (a voucher line carrying its PRDRowID).
 CREATE PROCEDURE CB_spRequireDetail_Load(IN MRowID VARCHAR(20), IN IsTemp BOOLEAN)
 BEGIN
     SELECT d.RowID, d.AccountID, d.DebtObjID, IFNULL(o.ObjectName1, '') AS DebtObjName, IFNULL(o.Address1, '') AS Address1,
            IFNULL(o.TaxCode, '') AS TaxCode, d.DebtID, '' AS RefID, d.OrglID, d.OrglRate, d.OrglAmt1, d.BaseAmt1, d.VatID,
            d.OrglAmt2, d.BaseAmt2, d.OrglAmt, d.BaseAmt, d.ProjID, d.JobID, d.CostID, d.InvName, d.InvAddr, d.InvCode, d.InvSeri,
-           d.InvNo, d.InvDate, d.InvRemark, d.InvMode, d.IsImpInv, d.Remark1, d.Remark2, d.iRow, 0 AS iLocked
+           d.InvNo, d.InvDate, d.InvRemark, d.InvMode, d.IsImpInv, d.Remark1, d.Remark2, d.iRow,
+           IF(EXISTS (SELECT 1 FROM GA_tblEntryDetail g WHERE g.PRDRowID = d.RowID AND g.SessionID = '' AND g.MRowID <> ''), 2, 0) AS iLocked
       FROM CB_tblRequireDetail d LEFT JOIN CL_tblObjectList o ON o.ObjectID = d.DebtObjID
      WHERE (IsTemp AND d.SessionID = MRowID AND d.MRowID = '') OR (NOT IsTemp AND d.MRowID = MRowID AND d.SessionID = '')
      ORDER BY d.iRow;

@@ -253,7 +253,8 @@ BEGIN
     DROP TEMPORARY TABLE IF EXISTS GA_ttVch;
 END //
 
--- The lines of a voucher, or (IsTemp) the lines staged under the session given as MRowID.
+-- The lines of a voucher, or (IsTemp) the lines staged under the session given as MRowID. iLocked 1 (no edit, no delete on GA_frmEntry
+-- and CB_frmVoucher): a credit line of a voucher whose e-invoice is issued, which the invoice took as its item or VAT (EV_spInvoice_Data).
 CREATE PROCEDURE GA_spEntryDetail_Load(IN MRowID VARCHAR(20), IN IsTemp BOOLEAN)
 BEGIN
     SELECT d.RowID, d.MRowID, d.AccountID, IFNULL(a.AccountName1, '') AS AccountName1, IFNULL(a.iAccount, 9) AS iAccount, d.Debit, d.Credit,
@@ -262,7 +263,7 @@ BEGIN
            IFNULL(c.CostName1, '') AS CostName1, d.Remark1, d.Remark2, d.OffsetID, d.VatID, d.VatAcctID, d.BaseAmtBefVat, d.BaseAmtVat,
            d.BaseAmtBefVat + d.BaseAmtVat AS BaseAmtAftVat, d.InvName, d.InvAddr, d.InvForm, d.InvSeri, d.InvNo, d.InvDate, d.InvCode,
            d.InvRemark, d.InvMode, d.InvRank, d.IsImpInv, d.CFID, IFNULL(b.BankNo, '') AS BankNo, d.BankRowID, d.PRDRowID, d.PRMRowID, d.iRow,
-           0 AS iLocked
+           IF(d.Credit <> 0 AND EXISTS (SELECT 1 FROM EV_tblInvoice v WHERE v.GAMRowID = d.MRowID AND v.InvStatus = 1), 1, 0) AS iLocked
       FROM GA_tblEntryDetail d
       LEFT JOIN CL_tblAccountList a ON a.AccountID = d.AccountID
       LEFT JOIN DM_tblDebtList l ON l.DebtID = d.DebtID
