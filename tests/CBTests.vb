@@ -246,6 +246,38 @@ Public Class CBTests
         zip.Dispose()
     End Sub
 
+    ' A payment request of 2500 that the user approved, 1000 of it paid by a voucher that took its line: its approval is one that a
+    ' user who is no administrator can't withdraw (an administrator still can), and its line is locked.
+    <Fact>
+    Public Sub PaymentRequest_TakenByAVoucherKeepsItsApprovalFromANonAdministratorAndLocksItsLine()
+        Clear()
+        Request("T9BQ1", "DP", 0, 2500D) : Voucher("T9BP1", "CP", 0, 1000D, "T9BQ1")
+        Exec("UPDATE CB_tblRequire SET iApp = 3, CreatorID = '" & JS_LoginID & "' WHERE MRowID = 'T9BQ1'")
+        Exec("REPLACE INTO AD_tblApproval (MRowID, BranchID, TransID, UserID, iLevel) VALUES ('T9BQA', '" & JS_BranchID & "', 'DP', '" & JS_LoginID & "', 1)")
+        Exec("DELETE FROM AP_tblApprovedLog WHERE MRowID = 'T9BQ1'")
+        Exec("INSERT INTO AP_tblApprovedLog (TransID, MRowID, BranchID, iApp, CreatorID) VALUES ('DP', 'T9BQ1', '" & JS_BranchID & "', 1, '" & JS_LoginID & "')")
+        Dim screen = Session.Open("DP")
+        Dim list = Session.Find(Of GridView)(screen, "dgvList")
+        list.FocusedRowHandle = Enumerable.Range(0, list.RowCount).Single(Function(i) CStr(list.GetRowCellValue(i, "MRowID")) = "T9BQ1")
+        Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabList")
+        tabs.SelectedTabPage = Session.Find(Of DevExpress.XtraTab.XtraTabPage)(screen, "pageDoc")
+        Application.DoEvents()
+        Assert.Equal({"2"}, Column(Session.Find(Of GridView)(screen, "dgvDetail"), "iLocked"))
+        Dim group = Session.Find(Of DevExpress.XtraEditors.GroupControl)(screen, "grbList")
+        group.PerformCustomButtonClick(group.CustomHeaderButtons.Cast(Of DevExpress.XtraEditors.ButtonPanel.IBaseButton).First(Function(b) "Status".Equals(b.Properties.Tag)))
+        Dim bar = Session.Find(Of AP_EntryBar)(screen, "EntryBar")
+        Dim admin = JS_IsAdmin, withdraw As New List(Of Boolean)
+        Try
+            For Each isAdmin In {False, True}
+                JS_IsAdmin = isAdmin
+                OnDialog(Of AP_frmApproval)(Sub(f) withdraw.Add(Session.Find(Of JS_RadioGroup)(f, "optApp").Properties.Items(2).Enabled), Sub() Session.Press(bar, "btnApproval"))
+            Next
+        Finally
+            JS_IsAdmin = admin
+        End Try
+        Assert.Equal({False, True}, withdraw)
+    End Sub
+
     ' Each report prints its rows through its template into the preview (FR_frmMaster): a receipt of 500 taking over a collection
     ' request of 800, a payment of 200, and a payment request of 900 not yet paid.
     <Theory>
