@@ -54,6 +54,17 @@ ALTER TABLE PM_tmpCompareItem DROP PRIMARY KEY, DROP KEY MRowID, ADD SessionID V
 
 DELIMITER //
 
+-- How far the comparison is ordered (the approval's withdraw rule through AP_tblEntryMap.ProgrFn): the QtyUM1 that order lines (PO)
+-- take of each line (PCMRowID, PRDRowID), up to the line's own, in percent of the lines' QtyUM1.
+CREATE FUNCTION PM_fnCompareProgr(MRowID VARCHAR(20)) RETURNS DECIMAL(18,2) READS SQL DATA
+BEGIN
+    RETURN (SELECT IFNULL(100 * SUM(LEAST(i.QtyUM1, IFNULL(x.QtyPO, 0))) / NULLIF(SUM(i.QtyUM1), 0), 0)
+              FROM PM_tblCompareItem i
+              LEFT JOIN (SELECT o.PRDRowID, SUM(o.QtyUM1) AS QtyPO FROM PM_tblOrderItem o WHERE o.PCMRowID = MRowID GROUP BY o.PRDRowID) x
+                ON x.PRDRowID = i.PRDRowID
+             WHERE i.MRowID = MRowID);
+END //
+
 -- The comparisons of TransID (all of them for the order that picks from them) that Where (alias P = comparison) selects.
 CREATE PROCEDURE PM_spCompare_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
@@ -135,14 +146,16 @@ BEGIN
     END IF;
 END //
 
--- The lines of comparison MRowID, or (IsTemp) those staged under the SessionID given as MRowID, with the requested item and vendors' names.
+-- The lines of comparison MRowID, or (IsTemp) those staged under the SessionID given as MRowID, with the requested item and vendors' names;
+-- iLocked 2 (no delete) on a line that an order took (PCMRowID, PRDRowID).
 CREATE PROCEDURE PM_spCompareItem_Load(IN TransRQ VARCHAR(10), IN MRowID VARCHAR(20), IN IsTemp BOOLEAN)
 BEGIN
     SELECT x.RowID, x.MRowID, x.PRDRowID, r.RequestID AS PRID, d.ItemID, c.ItemName1, d.ColorID, d.SizeID, x.UMID, c.UMID1, c.UMID2,
            c.UMID3, c.Factor1, c.Factor3, c.iDecUM1, c.iDecUM2, c.iDecUM3, x.QtyUM, x.QtyUM1, x.QtyUM2, x.QtyUM3, x.iVendorGet,
            x.Vendor0ID, v0.ObjectName1 AS Vendor0Name, x.Vendor1ID, v1.ObjectName1 AS Vendor1Name, x.Vendor2ID,
            v2.ObjectName1 AS Vendor2Name, x.Vendor3ID, v3.ObjectName1 AS Vendor3Name, x.Unit0Cost, x.Unit1Cost, x.Unit2Cost, x.Unit3Cost,
-           x.Notes1, x.Notes2, x.Notes3, x.mRow0ID, x.dRow1ID, x.dRow2ID, x.dRow3ID, x.Remark, 0 AS iLocked
+           x.Notes1, x.Notes2, x.Notes3, x.mRow0ID, x.dRow1ID, x.dRow2ID, x.dRow3ID, x.Remark,
+           IF(EXISTS (SELECT 1 FROM PM_tblOrderItem o WHERE o.PCMRowID = x.MRowID AND o.PCMRowID <> '' AND o.PRDRowID = x.PRDRowID), 2, 0) AS iLocked
       FROM (SELECT i.RowID, i.MRowID, i.PRDRowID, i.UMID, i.QtyUM, i.QtyUM1, i.QtyUM2, i.QtyUM3, i.iVendorGet, i.Vendor0ID, i.Vendor1ID,
                    i.Vendor2ID, i.Vendor3ID, i.Unit0Cost, i.Unit1Cost, i.Unit2Cost, i.Unit3Cost, i.Notes1, i.Notes2, i.Notes3, i.mRow0ID,
                    i.dRow1ID, i.dRow2ID, i.dRow3ID, i.Remark

@@ -215,7 +215,8 @@ BEGIN
 END //
 
 -- The lines of order MRowID, or (IsTemp) the lines staged under the SessionID given as MRowID, with the item's units; a line's
--- Deadline is its sales order line's (SODRowID) delivery limit, or none (9999-12-31).
+-- Deadline is its sales order line's (SODRowID) delivery limit, or none (9999-12-31); iLocked 2 (item fixed, no delete) on a line
+-- that a receipt or a child order (PODRowID) took.
 CREATE PROCEDURE PM_spOrderItem_Load(IN UserID VARCHAR(20), IN MRowID VARCHAR(20), IN IsTemp BOOLEAN)
 BEGIN
     SELECT q.*, IFNULL(c.ItemName1, '') AS ItemName1, IFNULL(c.ItemName1, '') AS CellHint, IFNULL(c.iItem, 0) AS iItem,
@@ -224,7 +225,8 @@ BEGIN
            IFNULL(c.iDecUM1, 0) AS iDecUM1, IFNULL(c.iDecUM2, 0) AS iDecUM2, IFNULL(c.iDecUM3, 0) AS iDecUM3,
            q.OrglAmtBefVat + q.OrglAmtVat AS OrglAmtAftVat, q.BaseAmtBefVat + q.BaseAmtVat AS BaseAmtAftVat,
            IFNULL(s.OrderID, '') AS SOID, IFNULL(a.AbcName1, '') AS AbcName1, CAST(IFNULL(l.LtdDate, '9999-12-31') AS DATE) AS Deadline,
-           '' AS FrameID, 0 AS iLocked
+           '' AS FrameID, IF(EXISTS (SELECT 1 FROM PM_tblReceiveItem r WHERE r.PODRowID = q.RowID)
+                             OR EXISTS (SELECT 1 FROM PM_tblOrderItem k WHERE k.PODRowID = q.RowID), 2, 0) AS iLocked
       FROM (SELECT i.* FROM PM_tblOrderItem i WHERE NOT IFNULL(IsTemp, 0) AND i.MRowID = MRowID
             UNION ALL
             SELECT t.RowID, t.MRowID, t.SOMRowID, t.MPMRowID, t.PRMRowID, t.PCMRowID, t.POMRowID, t.SODRowID, t.PRDRowID, t.PODRowID,

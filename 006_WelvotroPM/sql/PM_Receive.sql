@@ -211,7 +211,8 @@ BEGIN
     END IF;
 END //
 
--- The lines of document MRowID, or (IsTemp) the lines staged under the SessionID given as MRowID, with the item's units and names.
+-- The lines of document MRowID, or (IsTemp) the lines staged under the SessionID given as MRowID, with the item's units and names;
+-- iLocked 2 (item fixed, no delete) on a line that a return or an allocation (PODRowID) or an invoice (its RowID) took.
 CREATE PROCEDURE PM_spReceiveItem_Load(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN MRowID VARCHAR(20), IN IsTemp BOOLEAN)
 BEGIN
     SELECT q.*, IFNULL(c.ItemName1, '') AS ItemName1, IFNULL(c.ItemName1, '') AS CellHint, IFNULL(c.iItem, 0) AS iItem,
@@ -220,7 +221,9 @@ BEGIN
            IFNULL(c.iDecUM2, 0) AS iDecUM2, IFNULL(c.iDecUM3, 0) AS iDecUM3, IFNULL(c.VatID1, '') AS VatID1,
            q.OrglAmtBefVat + q.OrglAmtVat AS OrglAmtAftVat, q.BaseAmtBefVat + q.BaseAmtVat AS BaseAmtAftVat,
            IFNULL(p.OrderID, '') AS POID, IFNULL(s.OrderID, '') AS SOID, IFNULL(a.AbcName1, '') AS AbcName1, IFNULL(l.LotNo, '') AS LotNo,
-           IFNULL(r.DocumentID, '') AS RSID, '' AS FrameID, 0 AS iLocked, IFNULL(o.SODRowID, '') AS SODRowID,
+           IFNULL(r.DocumentID, '') AS RSID, '' AS FrameID,
+           IF(EXISTS (SELECT 1 FROM PM_tblReceiveItem k WHERE k.PODRowID = q.RowID)
+              OR EXISTS (SELECT 1 FROM PM_tblInvoiceItem v WHERE v.RowID = q.RowID), 2, 0) AS iLocked, IFNULL(o.SODRowID, '') AS SODRowID,
            IFNULL(o.PCMRowID, '') AS PCMRowID
       FROM (SELECT i.* FROM PM_tblReceiveItem i WHERE NOT IFNULL(IsTemp, 0) AND i.MRowID = MRowID
             UNION ALL

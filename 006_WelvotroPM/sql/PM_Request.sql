@@ -107,6 +107,13 @@ BEGIN
              WHERE i.MRowID = MRowID);
 END //
 
+-- A request line's lock (PM_spRequestItem_Load's iLocked): 2 once an order or a comparison (PRDRowID) took it, else 0.
+CREATE FUNCTION PM_fnRequestLock(RowID VARCHAR(20)) RETURNS TINYINT READS SQL DATA
+BEGIN
+    RETURN IF(EXISTS (SELECT 1 FROM PM_tblOrderItem o WHERE o.PRDRowID = RowID)
+              OR EXISTS (SELECT 1 FROM PM_tblCompareItem k WHERE k.PRDRowID = RowID), 2, 0);
+END //
+
 -- The requests of TransID (all of them for the order or comparison that picks from them) that Where (alias P = request) selects.
 CREATE PROCEDURE PM_spRequest_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
@@ -196,14 +203,15 @@ BEGIN
 END //
 
 -- The lines of request MRowID, or (IsTemp) the lines staged under the SessionID given as MRowID, with the item's units; a line's
--- Deadline is its sales order line's (SODRowID) delivery limit, or none (9999-12-31).
+-- Deadline is its sales order line's (SODRowID) delivery limit, or none (9999-12-31); iLocked 2 (item fixed, no delete) on a line
+-- that an order or a comparison (PRDRowID) took.
 CREATE PROCEDURE PM_spRequestItem_Load(IN UserID VARCHAR(20), IN MRowID VARCHAR(20), IN IsTemp BOOLEAN)
 BEGIN
     SELECT i.RowID, i.MRowID, i.SOMRowID, i.MPMRowID, i.IPMRowID, i.SODRowID, IFNULL(so.OrderID, '') AS SOID,
            IFNULL(mp.MasterID, '') AS MPID, IFNULL(ip.MasterID, '') AS IPID, i.DevDate,
            i.StoreID, i.ItemID, c.ItemName1, i.ColorID, i.SizeID, i.AbcID, c.UMID, c.UMID1, c.UMID2, c.UMID3, c.Factor, c.Factor1,
            c.Factor3, c.iDecUM, c.iDecUM1, c.iDecUM2, c.iDecUM3, c.iItem, i.MarginPer, i.QtyUM1, i.QtyUM2, i.QtyUM3, i.QtyUM1 AS QtyUM1RM,
-           i.CostUM1, i.CostAmt, i.Remark1, i.Remark2, i.SignalID, i.ToolsID, i.iRow, '' AS FrameID, 0 AS iLocked, '' AS ViewI3ID,
+           i.CostUM1, i.CostAmt, i.Remark1, i.Remark2, i.SignalID, i.ToolsID, i.iRow, '' AS FrameID, PM_fnRequestLock(i.RowID) AS iLocked, '' AS ViewI3ID,
            CAST(IFNULL(l.LtdDate, '9999-12-31') AS DATE) AS Deadline
       FROM PM_tblRequestItem i LEFT JOIN CL_tblItemList c ON c.ItemID = i.ItemID LEFT JOIN SM_tblOrderItem l ON l.RowID = i.SODRowID
       LEFT JOIN SM_tblOrder so ON so.MRowID = i.SOMRowID LEFT JOIN MM_tblMaster mp ON mp.MRowID = i.MPMRowID
@@ -214,7 +222,7 @@ BEGIN
            IFNULL(ip.MasterID, ''), t.DevDate, t.StoreID, t.ItemID, c.ItemName1,
            t.ColorID, t.SizeID, t.AbcID, c.UMID, c.UMID1, c.UMID2, c.UMID3, c.Factor, c.Factor1, c.Factor3, c.iDecUM, c.iDecUM1,
            c.iDecUM2, c.iDecUM3, c.iItem, t.MarginPer, t.QtyUM1, t.QtyUM2, t.QtyUM3, t.QtyUM1, t.CostUM1, t.CostAmt, t.Remark1,
-           t.Remark2, t.SignalID, '', t.iRow, '', 0, '', CAST(IFNULL(l.LtdDate, '9999-12-31') AS DATE)
+           t.Remark2, t.SignalID, '', t.iRow, '', PM_fnRequestLock(t.RowID), '', CAST(IFNULL(l.LtdDate, '9999-12-31') AS DATE)
       FROM PM_tmpRequestItem t LEFT JOIN CL_tblItemList c ON c.ItemID = t.ItemID LEFT JOIN SM_tblOrderItem l ON l.RowID = t.SODRowID
       LEFT JOIN SM_tblOrder so ON so.MRowID = t.SOMRowID LEFT JOIN MM_tblMaster mp ON mp.MRowID = t.MPMRowID
       LEFT JOIN IM_tblMaster ip ON ip.MRowID = t.IPMRowID

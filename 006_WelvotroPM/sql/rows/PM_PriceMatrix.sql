@@ -1,10 +1,10 @@
 -- Grid layouts of the price list (PP, PM_frmPriceMatrix: its list PP and lines PPI) and of the price comparison (PC,
 -- PM_frmCompare: its list PC and lines PCI, banded), as PM_spPriceMatrix_Find/PM_spPriceMatrixItem_Load and PM_spCompare_Find/
 -- PM_spCompareItem_Load return them; lookups (10) and combos (6) where the screens load a CL list. The comparison's transaction, its
--- and the price list's document maps (their next numbers).
+-- and the price list's document maps (their next numbers; the comparison's progress PM_fnCompareProgr).
 INSERT IGNORE INTO AD_tblTransList (TransID, TransName1, ModuleID, iRow) SELECT l.MenuID, l.MenuName1, l.ModuleID, l.iRow FROM AD_tblMenuList l WHERE l.MenuID IN ('PC', 'PR');
-INSERT INTO AP_tblEntryMap (TransID, TblName, IDName, DateName) VALUES ('PC', 'PM_tblCompare', 'EntryID', 'EntryDate'),
-('PP', 'PM_tblPriceMatrix', 'MatrixID', 'Date1');
+INSERT INTO AP_tblEntryMap (TransID, TblName, IDName, DateName, ProgrFn) VALUES ('PC', 'PM_tblCompare', 'EntryID', 'EntryDate', 'PM_fnCompareProgr'),
+('PP', 'PM_tblPriceMatrix', 'MatrixID', 'Date1', '');
 INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly, IsCount, IsFilterRow, IsGroupPanel, IsShowFooter) VALUES
 ('PP', N'Bảng giá hàng mua', 1, 0, 1, 0, 0), ('PPI', N'Bảng giá hàng mua: mặt hàng', 0, 0, 0, 0, 0),
 ('PC', N'So sánh chọn giá', 1, 0, 1, 0, 0), ('PCI', N'So sánh chọn giá: mặt hàng', 0, 0, 0, 0, 1);
