@@ -494,9 +494,9 @@ Public Class PMTests
     End Sub
 
     ' A receipt of 1 of the order's 4 fills the order's bar to 25, and on Sửa its date, branch, vendor, debt object, currency and parent
-    ' flag stay locked.
+    ' flag stay locked, and the line it took keeps its item and stays above the grid's delete lock (DeliLocked).
     <Fact>
-    Public Sub Order_AReceiptFillsItsBarAndLocksItsHeaderOnEdit()
+    Public Sub Order_AReceiptFillsItsBarAndLocksItsHeaderAndLineOnEdit()
         Clear()
         Exec("DELETE i, o FROM PM_tblOrder o LEFT JOIN PM_tblOrderItem i ON i.MRowID = o.MRowID WHERE o.ObjectID = '" & Vendor & "'")
         SavedEntry("PO", "slkObjectID=" & Vendor, "slkDebtObjID=" & Vendor, "slkStaffID=" & Vendor, "cmbPaymentID=T9MT", "txtMemo1=Đặt thử",
@@ -509,6 +509,10 @@ Public Class PMTests
         For Each box In {"cldOrderDate", "cmbBranchID", "slkObjectID", "slkDebtObjID", "cmbOrglID", "chkIsParent"}
             Assert.False(Session.Find(Of Control)(reopened, box).Enabled, box)
         Next
+        Dim lines = Session.Find(Of JS_GridBand)(reopened, "dgbItem")
+        lines.FocusedRowHandle = 0 : lines.FocusedColumn = lines.Columns("ItemID")
+        Assert.False(CBool(GetType(DevExpress.XtraGrid.Views.Base.ColumnView).GetMethod("RaiseShowingEditor", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lines, Nothing)))
+        Assert.True(CInt(lines.GetRowCellValue(0, "iLocked")) > lines.DeliLocked)
     End Sub
     ' The dashboard's PO tile counts the user's new order as awaiting approval, and its click lists the orders it counts.
     <Fact>
