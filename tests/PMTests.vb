@@ -494,7 +494,7 @@ Public Class PMTests
     End Sub
 
     ' A receipt of 1 of the order's 4 fills the order's bar to 25, and on Sửa its date, branch, vendor, debt object, currency and parent
-    ' flag stay locked, and the line it took keeps its item and stays above the grid's delete lock (DeliLocked).
+    ' flag stay locked, and the line it took keeps its item and can't be deleted.
     <Fact>
     Public Sub Order_AReceiptFillsItsBarAndLocksItsHeaderAndLineOnEdit()
         Clear()
@@ -512,7 +512,11 @@ Public Class PMTests
         Dim lines = Session.Find(Of JS_GridBand)(reopened, "dgbItem")
         lines.FocusedRowHandle = 0 : lines.FocusedColumn = lines.Columns("ItemID")
         Assert.False(CBool(GetType(DevExpress.XtraGrid.Views.Base.ColumnView).GetMethod("RaiseShowingEditor", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lines, Nothing)))
-        Assert.True(CInt(lines.GetRowCellValue(0, "iLocked")) > lines.DeliLocked)
+        Dim menu As New DevExpress.XtraGrid.Views.Grid.PopupMenuShowingEventArgs(DevExpress.XtraGrid.Views.Grid.GridMenuType.Row, New DevExpress.XtraGrid.Menu.GridViewMenu(lines),
+                                                                                New DevExpress.XtraGrid.Views.Grid.ViewInfo.GridHitInfo With {.RowHandle = 0}, Point.Empty)
+        lines.MenuShowing(menu)
+        menu.Menu.Items.Cast(Of DevExpress.Utils.Menu.DXMenuItem).Single(Function(m) "mnuDel1".Equals(m.Tag)).GenerateClickEvent()
+        Assert.Equal("Dòng này bị khóa: Cấm xóa", lines.GetDataRow(0).RowError)
     End Sub
     ' The dashboard's PO tile counts the user's new order as awaiting approval, and its click lists the orders it counts.
     <Fact>

@@ -5,8 +5,8 @@ Imports DevExpress.XtraGrid.Views.BandedGrid
 
 ''' <summary>
 ''' The banded twin of JS_GridView: the same grid and menu ids, check-box selection, row numbers,
-''' Enter moving to the next cell, Ctrl+D copying the cell above, and the grid menu from
-''' AP_spGridMenu_Get whose items raise MenuClick.
+''' Enter moving to the next cell, Ctrl+D copying the cell above, the grid menu from
+''' AP_spGridMenu_Get whose items raise MenuClick, and the row delete that DeliLocked guards.
 ''' </summary>
 <ToolboxItem(False)>
 Public Class JS_GridBand
@@ -165,6 +165,20 @@ Public Class JS_GridBand
             Next
         End If
         RaiseEvent PopupMenuShowed(e)
+        If OptionsBehavior.ReadOnly OrElse Not OptionsBehavior.Editable OrElse OptionsBehavior.AllowDeleteRows <> DevExpress.Utils.DefaultBoolean.True OrElse e.HitInfo.RowHandle < 0 Then Return
+        Dim del As New JS_DXMenuItem With {.RowIndex = e.HitInfo.RowHandle, .Caption = If(JS_Common.JS_LangID.Equals("EG"), "Delete focused row", "Xóa 1 dòng đang đứng"), .Tag = "mnuDel1", .Image = My.Resources.Del}
+        AddHandler del.Click, Sub(s, a) RowDel(del.RowIndex)
+        e.Menu.Items.Add(del)
+    End Sub
+    ''' <summary>Deletes a row, as JS_GridView's mnuDel1 does: a row whose iLocked is above DeliLocked stays, with a row error.</summary>
+    Private Sub RowDel(rowHandle As Integer)
+        Dim r As DataRow = GetDataRow(rowHandle)
+        If r Is Nothing Then Return
+        If r.Table.Columns.Contains("iLocked") AndAlso r("iLocked") > DeliLocked Then
+            r.RowError = If(JS_Common.JS_LangID.Equals("EG"), "This row was locked: Deny delete", "Dòng này bị khóa: Cấm xóa")
+            Return
+        End If
+        DeleteRow(rowHandle)
     End Sub
 End Class
 
