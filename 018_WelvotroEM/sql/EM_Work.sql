@@ -126,10 +126,11 @@ BEGIN
     UPDATE EM_tblWorkItem i SET i.WorkID = WorkID, i.SessionID = '' WHERE i.SessionID = IFNULL(SessionID, '') AND i.SessionID <> '';
 END //
 
--- A job is in use while an order (EO) keeps it as its template.
+-- A job is in use while an order (EO) keeps it as its template or a saved plan's line (EM) names it.
 CREATE PROCEDURE EM_spWork_Ref(IN WorkID VARCHAR(20))
 BEGIN
-    SELECT COUNT(*) AS RefCounted FROM EM_tblOrder o WHERE o.WorkID = WorkID;
+    SELECT (SELECT COUNT(*) FROM EM_tblOrder o WHERE o.WorkID = WorkID)
+         + (SELECT COUNT(*) FROM EM_tblMasterDetail d WHERE d.WorkID = WorkID AND d.MRowID <> '') AS RefCounted;
 END //
 
 CREATE PROCEDURE EM_spWork_Del(IN MenuID VARCHAR(10), IN WorkID VARCHAR(20))
