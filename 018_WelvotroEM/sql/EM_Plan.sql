@@ -174,12 +174,34 @@ BEGIN
 END //
 
 -- Orders -----------------------------------------------------------------------------------------------------
--- The order list (alias O in the screen's Where); number and date also as DocumentID/DocumentDate, which IM's pickers read.
+-- How far the order is carried out (EO's bar prgEO; the approval's withdraw rule through AP_tblEntryMap.ProgrFn): the share of its
+-- machines that a result (ER, EOMRowID) took, in percent; an order without machines, 100 once it has a result.
+CREATE FUNCTION EM_fnOrderProgr(MRowID VARCHAR(20)) RETURNS DECIMAL(18,2) READS SQL DATA
+BEGIN
+    RETURN (SELECT IF(COUNT(m.RowID) = 0, 100 * EXISTS (SELECT 1 FROM EM_tblResult r WHERE r.EOMRowID = o.MRowID),
+                      100 * SUM(EXISTS (SELECT 1 FROM EM_tblResult r WHERE r.EOMRowID = o.MRowID AND r.MachineID = m.MachineID)) / COUNT(m.RowID))
+              FROM EM_tblOrder o LEFT JOIN EM_tblOrderMac m ON m.MRowID = o.MRowID AND m.SessionID = ''
+             WHERE o.MRowID = MRowID GROUP BY o.MRowID);
+END //
+
+-- The order's state as the list colours it, as SO's (SM_fnOrderColor): closed 0; 2 awaiting approval; of the approved, by its machines'
+-- first work date, 3 not yet due, 4 due today, 5 overdue.
+CREATE FUNCTION EM_fnOrderColor(MRowID VARCHAR(20)) RETURNS TINYINT READS SQL DATA
+BEGIN
+    RETURN (SELECT CASE WHEN o.iClosed <> 0 THEN 0 WHEN o.iApp < 3 THEN 2 WHEN MIN(m.WorkDate) > CURDATE() THEN 3
+                        WHEN MIN(m.WorkDate) = CURDATE() THEN 4 WHEN MIN(m.WorkDate) < CURDATE() THEN 5 ELSE 0 END
+              FROM EM_tblOrder o LEFT JOIN EM_tblOrderMac m ON m.MRowID = o.MRowID AND m.SessionID = ''
+             WHERE o.MRowID = MRowID GROUP BY o.MRowID, o.iClosed, o.iApp);
+END //
+
+-- The order list (alias O in the screen's Where); number and date also as DocumentID/DocumentDate, which IM's pickers read. ProgrEO is
+-- EM_fnOrderProgr; iColor, on UserID's own orders, EM_fnOrderColor.
 CREATE PROCEDURE EM_spOrder_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
+    SET @EM_user = IFNULL(UserID, '');
     SET @EM_sql = CONCAT('SELECT O.* FROM (SELECT o.MRowID, o.OrderID, o.OrderDate, o.OrderID AS DocumentID, o.OrderDate AS DocumentDate, o.Memo1, o.Memo2, o.DepartID, o.BranchID, o.ModelID, ',
                          'o.WorkID, IFNULL(w.WorkName1, '''') AS WorkName1, IFNULL(w.iWork, 0) AS iWork, o.StaffID, o.iApp, o.iClosed, ',
-                         '(SELECT COUNT(*) FROM EM_tblResult r WHERE r.EOMRowID = o.MRowID) AS ProgrEO, 0 AS iColor, o.TransID, o.CreatorID, o.CreatedDate ',
+                         'EM_fnOrderProgr(o.MRowID) AS ProgrEO, IF(o.CreatorID = @EM_user, EM_fnOrderColor(o.MRowID), 0) AS iColor, o.TransID, o.CreatorID, o.CreatedDate ',
                          'FROM EM_tblOrder o LEFT JOIN EM_tblWork w ON w.WorkID = o.WorkID) O ',
                          IFNULL(`Where`, ''), ' ORDER BY O.OrderDate, O.OrderID');
     PREPARE EM_stmt FROM @EM_sql;
