@@ -101,11 +101,12 @@ BEGIN
     DELETE w FROM SS_tblWeighing w WHERE w.mRowID = mRowID;
 END //
 
--- The GA documents linked to the ticket.
+-- The GA documents linked to the ticket, with their number and date.
 CREATE PROCEDURE SS_spWeighing_Item(IN mRowID VARCHAR(20))
 BEGIN
-    SELECT m.GAmRowID, m.TransGA, m.DWmRowID, m.Weight3, m.Remark3, m.CreatorID, m.CreatedDate
-      FROM SS_tblWeighingMap m WHERE m.DWmRowID = mRowID ORDER BY m.CreatedDate;
+    SELECT m.GAmRowID, m.TransGA, IFNULL(e.DocumentID, '') AS DocumentID, e.DocumentDate, m.DWmRowID, m.Weight3, m.Remark3, m.CreatorID,
+           m.CreatedDate
+      FROM SS_tblWeighingMap m LEFT JOIN GA_tblEntry e ON e.MRowID = m.GAmRowID WHERE m.DWmRowID = mRowID ORDER BY m.CreatedDate;
 END //
 
 -- Merge check: ErrorCode '' lets SS_spWeighing_Merge2 join ticket MergeID into mRowID.

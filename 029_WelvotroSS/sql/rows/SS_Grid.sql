@@ -142,8 +142,10 @@ INSERT INTO AP_tblGridColu (GridID, ColName, ColField, GridCaption, ColWidth, Co
 ('YPVW', 'EditedDate', 'EditedDate', N'Ngày sửa', 90, 3, 0, '', 35, 1, 0),
 ('YPVWI', 'GAmRowID', 'GAmRowID', N'Mã chứng từ', 100, 4, 0, '', 1, 0, 0),
 ('YPVWI', 'TransGA', 'TransGA', N'Nghiệp vụ', 70, 4, 0, '', 2, 1, 0),
-('YPVWI', 'DWmRowID', 'DWmRowID', N'Phiếu cân xe', 100, 4, 0, '', 3, 0, 0),
-('YPVWI', 'Weight3', 'Weight3', N'Trọng lượng', 90, 2, 0, 'N2', 4, 1, 1),
-('YPVWI', 'Remark3', 'Remark3', N'Đồ dùng theo xe', 250, 4, 0, '', 5, 1, 0),
-('YPVWI', 'CreatorID', 'CreatorID', N'Người tạo', 80, 4, 0, '', 6, 1, 0),
-('YPVWI', 'CreatedDate', 'CreatedDate', N'Ngày tạo', 120, 3, 0, '{0:dd/MM/yyyy HH:mm}', 7, 1, 0);
+('YPVWI', 'DocumentID', 'DocumentID', N'Số chứng từ', 100, 4, 0, '', 3, 1, 0),
+('YPVWI', 'DocumentDate', 'DocumentDate', N'Ngày chứng từ', 80, 3, 0, '', 4, 1, 0),
+('YPVWI', 'DWmRowID', 'DWmRowID', N'Phiếu cân xe', 100, 4, 0, '', 5, 0, 0),
+('YPVWI', 'Weight3', 'Weight3', N'Trọng lượng', 90, 2, 0, 'N2', 6, 1, 1),
+('YPVWI', 'Remark3', 'Remark3', N'Đồ dùng theo xe', 250, 4, 0, '', 7, 1, 0),
+('YPVWI', 'CreatorID', 'CreatorID', N'Người tạo', 80, 4, 0, '', 8, 1, 0),
+('YPVWI', 'CreatedDate', 'CreatedDate', N'Ngày tạo', 120, 3, 0, '{0:dd/MM/yyyy HH:mm}', 9, 1, 0);
