@@ -82,21 +82,23 @@ Public Class EMTests
         Assert.Equal(0, CInt(Value("SELECT iWork FROM EM_tblWork WHERE WorkID = 'T9WA' AND WorkName1 = 'Tra dầu máy'")))
     End Sub
 
-    ' EWL deletes a job no order uses, and refuses one that an order (EO) keeps as its template.
+    ' EWL deletes a job no order uses, and refuses one that an order (EO) keeps as its template or a plan's line (EM) names.
     <Fact>
-    Public Sub Work_DeletedOnItsScreenUnlessAnOrderUsesIt()
+    Public Sub Work_DeletedOnItsScreenUnlessAnOrderOrPlanUsesIt()
         Exec("DELETE FROM EM_tblOrder WHERE MRowID = 'T9WO'")
-        Exec("REPLACE INTO EM_tblWork (WorkID, WorkName1) VALUES ('T9WU', 'Đang dùng'), ('T9WN', 'Không dùng')")
+        Exec("DELETE FROM EM_tblMasterDetail WHERE MRowID = 'T9WM'")
+        Exec("REPLACE INTO EM_tblWork (WorkID, WorkName1) VALUES ('T9WU', 'Đang dùng'), ('T9WN', 'Không dùng'), ('T9WP', 'Trong kế hoạch')")
         Exec("INSERT INTO EM_tblOrder (MRowID, OrderID, WorkID) VALUES ('T9WO', 'T9WO', 'T9WU')")
+        Exec("INSERT INTO EM_tblMasterDetail (MRowID, MachineID, WorkID) VALUES ('T9WM', 'T9M', 'T9WP')")
         Using Session.Answer(DialogResult.Yes)
-            For Each id In {"T9WU", "T9WN"}
+            For Each id In {"T9WU", "T9WN", "T9WP"}
                 Dim screen = Session.Open("EWL")
                 Dim list = ListOf(Of EM_clsWork)(screen)
                 list.ListBind.Position = list.ListData.Rows.IndexOf(list.ListData.Rows.Cast(Of DataRow).Single(Function(r) CStr(r("WorkID")) = id))
                 Session.Press(screen, "btnDel")
             Next
         End Using
-        Assert.Equal("T9WU", Value("SELECT GROUP_CONCAT(WorkID) FROM EM_tblWork WHERE WorkID IN ('T9WU', 'T9WN')"))
+        Assert.Equal("T9WP,T9WU", Value("SELECT GROUP_CONCAT(WorkID ORDER BY WorkID) FROM EM_tblWork WHERE WorkID IN ('T9WU', 'T9WN', 'T9WP')"))
     End Sub
 
     <Fact>

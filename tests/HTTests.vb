@@ -551,6 +551,28 @@ Public Class HTTests
             Session.Press(sc, "btnSave")
         Next
     End Sub
+    ' HT58's employee cell: F3 opens the picker on the screen's code, and it lists the employees.
+    <Fact>
+    Public Sub SeniorAdj_EmployeeCellsF3ListsTheEmployees()
+        Rows()
+        Dim sc = Session.Open("HT58")
+        Session.Find(Of JS_FindBar)(sc, "JS_FindBar1").Find()
+        Dim adj = CType(Session.Find(Of Object)(sc, "ListData"), DataTable)
+        adj.Rows.Add(adj.NewRow())
+        Dim grid = Session.Find(Of GridView)(sc, "dgvList")
+        grid.FocusedRowHandle = grid.RowCount - 1
+        grid.FocusedColumn = grid.Columns("EmpID")
+        grid.ShowEditor()
+        Application.DoEvents()
+        Dim box = Session.Find(Of Control)(sc, "dgcList").Controls(0).Controls.OfType(Of DevExpress.XtraEditors.ButtonEdit).Single(Function(b) b.Visible)
+        Dim listed As String = Nothing
+        OnDialog(Of Welvotro.AP.AP_frmPrintList)(Sub(f)
+                                                     Session.Find(Of JS_FindBar)(f, "JS_FindBar1").Find()
+                                                     Dim list = Session.Find(Of GridView)(f, "dgvList")
+                                                     listed = String.Join(",", Enumerable.Range(0, list.RowCount).Select(Function(i) CStr(list.GetRowCellValue(i, "PrintID"))).Where(Function(x) x.StartsWith("HTT")))
+                                                 End Sub, Sub() GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(box, {New KeyEventArgs(Keys.F3)}))
+        Assert.Equal("HTT1,HTT2", listed)
+    End Sub
     ' HT35's scans of an employee found and corrected in their grid: a shift picked gives its hours, and hours worked entered fix the scan (IsFixed).
     <Fact>
     Public Sub MachineTimeEdit_FixesAScanGivenItsHours()
