@@ -621,6 +621,20 @@ Public Class MMTests
         Assert.Equal({Material & "|2.500000"}, Rows("SELECT m.MItemID, m.QtyUM1 FROM MM_tblNorm n JOIN MM_tblNormM m ON m.MRowID = n.MRowID WHERE n.FItemID = 'T38P2'"))
     End Sub
 
+    ' MN: 4 entered on a saved line of a material whose third unit is 3 of its first gives 12 in the third unit, and saves so.
+    <Fact>
+    Public Sub Norm_ASavedLinesThirdUnitFollowsItsFirst()
+        Norm()
+        Exec("UPDATE MM_tblNorm SET iApp = 1 WHERE MRowID = 'T38N1'")
+        Exec("UPDATE CL_tblItemList SET Factor3 = 3, iDecUM3 = 2 WHERE ItemID = '" & Material & "'")
+        Dim screen = NormScreen(Product, "btnEdit")
+        Session.Find(Of GridView)(screen, "dgvItemM").SetRowCellValue(0, "QtyUM1", 4D)
+        Using Session.Answer(DialogResult.Cancel)
+            Session.Press(screen, "btnSave")
+        End Using
+        Assert.Equal({"12.000000"}, Rows("SELECT QtyUM3 FROM MM_tblNormM WHERE MRowID = 'T38N1'"))
+    End Sub
+
     ' MN's btnRowCopy: the focused material line goes to the product's other version ticked in the dialog.
     <Fact>
     Public Sub Norm_RowCopyGivesTheLineToTheVersionTicked()
@@ -1445,6 +1459,33 @@ Public Class MMTests
             Assert.Equal(25D, CDec(Session.Find(Of DevExpress.XtraEditors.ProgressBarControl)(screen, "prgProcPer").EditValue))
             Session.Press(Session.Find(Of Control)(screen, "JS_ActionBar1"), "btnEdit")
             Assert.False(Session.Find(Of Control)(screen, "cmbBranchID").Enabled OrElse Session.Find(Of Control)(screen, "chkIsWrap").Enabled)
+        Finally
+            ReceiptOrderClear()
+        End Try
+    End Sub
+
+    ' MO on Sửa: the line MF received keeps its product and its deletion is refused, while a line no receipt took is deleted.
+    <Fact>
+    Public Sub Order_AReceivedLineKeepsItsProductAndCannotBeDeleted()
+        ReceiptOrder()
+        Try
+            EnterReceipt("T38 nhập khóa")
+            Exec("REPLACE INTO MM_tblOrderF (RowID, MRowID, StoreID, FItemID, QtyUM1, QtyUM2, iRow) VALUES ('T38F32', 'T38O31', 'T38K1', '" & Material & "', 10, 10, 2)")
+            Dim screen = Session.Open("MO")
+            Dim list = Session.Find(Of GridView)(screen, "dgvList")
+            list.FocusedRowHandle = Enumerable.Range(0, list.RowCount).Single(Function(i) CStr(list.GetRowCellValue(i, "OrderID")) = "T38O-31")
+            Application.DoEvents()
+            Session.Press(Session.Find(Of Control)(screen, "JS_ActionBar1"), "btnEdit")
+            Dim lines = Session.Find(Of JS_GridView)(screen, "dgvItemF")
+            For Each item In {Product, Material}
+                Dim hit As New DevExpress.XtraGrid.Views.Grid.ViewInfo.GridHitInfo With {.RowHandle = Enumerable.Range(0, lines.RowCount).Single(Function(i) CStr(lines.GetRowCellValue(i, "FItemID")) = item)}
+                Dim e As New PopupMenuShowingEventArgs(GridMenuType.Row, New DevExpress.XtraGrid.Menu.GridViewMenu(lines), hit, Point.Empty)
+                lines.MenuShowing(e)
+                e.Menu.Items.Cast(Of DevExpress.Utils.Menu.DXMenuItem).Single(Function(m) "mnuDel1".Equals(m.Tag)).OnClick()
+            Next
+            Assert.Equal({Product}, Enumerable.Range(0, lines.RowCount).Select(Function(i) CStr(lines.GetRowCellValue(i, "FItemID"))))
+            lines.FocusedRowHandle = 0 : lines.FocusedColumn = lines.Columns("FItemID")
+            Assert.False(CBool(GetType(DevExpress.XtraGrid.Views.Base.ColumnView).GetMethod("RaiseShowingEditor", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lines, Nothing)))
         Finally
             ReceiptOrderClear()
         End Try

@@ -94,13 +94,27 @@ BEGIN
                              / NULLIF((SELECT SUM(r.QtyUM1) FROM MM_tblMasterR r WHERE r.MRowID = MRowID), 0)), 0);
 END //
 
+-- A plan's state as its list colours it, as MO's (MM_fnOrderColor): 9 closed, 2 awaiting approval (iApp below 3), and of the approved
+-- by its due date (the latest of its lines' DevDate) 3 not yet due, 4 due today, 5 overdue; 0 approved with no due date.
+CREATE FUNCTION MM_fnMasterColor(MRowID VARCHAR(20)) RETURNS TINYINT
+    READS SQL DATA
+BEGIN
+    DECLARE vDue DATE;
+    DECLARE vApp TINYINT;
+    DECLARE vClosed TINYINT;
+    SELECT m.iApp, m.iClosed, (SELECT DATE(MAX(r.DevDate)) FROM MM_tblMasterR r WHERE r.MRowID = m.MRowID)
+      INTO vApp, vClosed, vDue FROM MM_tblMaster m WHERE m.MRowID = MRowID;
+    RETURN CASE WHEN vClosed <> 0 THEN 9 WHEN vApp < 3 THEN 2 WHEN vDue > CURDATE() THEN 3 WHEN vDue = CURDATE() THEN 4
+                WHEN vDue < CURDATE() THEN 5 ELSE 0 END;
+END //
+
 -- The plans that Where selects (alias M = the plan; A = the user's right of menu TransID on its branch, read by the list's Except);
--- ProcPer how far each is ordered (MM_fnMasterProgr).
+-- ProcPer how far each is ordered (MM_fnMasterProgr); iColor its state (MM_fnMasterColor).
 CREATE PROCEDURE MM_spMaster_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
     SET @MM_user = IFNULL(UserID, ''), @MM_trans = IFNULL(TransID, '');
     SET @MM_sql = CONCAT('SELECT M.* FROM (SELECT m.MRowID, m.MasterID, m.MasterDate, DATE_FORMAT(m.MasterDate, ''%Y/%m'') AS PeriodID, ',
-        'm.Memo1, m.Memo2, m.BranchID, m.TransID, m.iApp, m.iClosed, m.iSource, MM_fnMasterProgr(m.MRowID) AS ProcPer, 0 AS iColor, ',
+        'm.Memo1, m.Memo2, m.BranchID, m.TransID, m.iApp, m.iClosed, m.iSource, MM_fnMasterProgr(m.MRowID) AS ProcPer, MM_fnMasterColor(m.MRowID) AS iColor, ',
         '(SELECT IFNULL(GROUP_CONCAT(DISTINCT o.OrderID ORDER BY o.OrderID SEPARATOR '', ''), '''') FROM MM_tblMasterR r ',
         'JOIN SM_tblOrder o ON o.MRowID = r.SOMRowID WHERE r.MRowID = m.MRowID) AS SOList, ',
         '(SELECT IFNULL(SUM(r.QtyUM1), 0) FROM MM_tblMasterR r WHERE r.MRowID = m.MRowID) AS QtyUM1, m.CreatorID, m.CreatedDate ',

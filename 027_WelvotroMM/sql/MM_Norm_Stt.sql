@@ -1,4 +1,5 @@
 -- MM's norms (bills of materials, MM_clsNorm's fields): a product (item, colour, size, version) and the materials it takes per unit.
+-- TransID and iClosed are what the entry map (MN's entry bar: state, closing) reads of a norm.
 -- MM_fnNormApp gives a product's norm state as the MP/MO lines read it (0 none, else the norm's iApp: 1-2 waiting, 3 approved);
 -- MM_spNorm_Stt the norm state of a document's products (AP_clsNormStatus: iNorm 0 no norm, 1 not approved, 2 approved).
 
@@ -15,6 +16,8 @@ CREATE TABLE MM_tblNorm (
     Memo2       VARCHAR(250)  NOT NULL DEFAULT '',
     Remark      VARCHAR(500)  NOT NULL DEFAULT '',
     iApp        TINYINT UNSIGNED NOT NULL DEFAULT 1,
+    iClosed     TINYINT UNSIGNED NOT NULL DEFAULT 0,
+    TransID     VARCHAR(10)   NOT NULL DEFAULT 'MN',
     CreatorID   VARCHAR(20)   NOT NULL DEFAULT '',
     CreatedDate DATETIME      NOT NULL DEFAULT CURRENT_TIMESTAMP,
     KEY (FItemID, FColorID, FSizeID)

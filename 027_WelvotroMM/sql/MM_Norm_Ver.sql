@@ -140,8 +140,8 @@ BEGIN
            IFNULL(c.UMID2, '') AS UMID2, IFNULL(c.UMID3, '') AS UMID3, q.LossPer, q.QtyUM1, q.QtyUM2, q.QtyUM3,
            CASE 'KG' WHEN c.UMID1 THEN q.QtyUM1 WHEN c.UMID2 THEN q.QtyUM2 WHEN c.UMID3 THEN q.QtyUM3 ELSE 0 END AS QtyUM,
            q.CostUM1, q.CostUM2, q.CostUM3, q.CostAmt, q.IsWrap, q.IsFixCost, q.Remark1, q.Remark2, q.iRow, IFNULL(c.iDecUM1, 0) AS iDecUM1,
-           IFNULL(c.iDecUM2, 0) AS iDecUM2, IFNULL(c.IsColor, 0) AS IsColor, IFNULL(c.IsSize, 0) AS IsSize, IFNULL(c.Factor1, 1) AS Factor1,
-           IFNULL(c.Factor3, 0) AS Factor3
+           IFNULL(c.iDecUM2, 0) AS iDecUM2, IFNULL(c.iDecUM3, 0) AS iDecUM3, IFNULL(c.IsColor, 0) AS IsColor, IFNULL(c.IsSize, 0) AS IsSize,
+           IFNULL(c.Factor1, 1) AS Factor1, IFNULL(c.Factor3, 0) AS Factor3
       FROM (SELECT m.* FROM MM_tblNormM m WHERE NOT IFNULL(IsTemp, 0) AND m.MRowID = MRowID
             UNION ALL
             SELECT t.RowID, t.MRowID, t.MItemID, t.MColorID, t.MSizeID, t.MVerID, t.LossPer, t.QtyUM1, t.QtyUM2, t.QtyUM3, t.IsWrap, t.iRow,

@@ -242,7 +242,8 @@ BEGIN
 END //
 
 -- The product and scrap lines of order MRowID (IsTemp: those staged under the session given as MRowID), with the item's units; the
--- product also as ItemID, which the lines' row menu (CLIPR, CLI) reads.
+-- product also as ItemID, which the lines' row menu (CLIPR, CLI) reads; iLocked 2 on a line whose product a receipt (MF, OF) took
+-- of the order, which keeps its product and refuses its deletion.
 -- One table is read at a time (no UNION), so IsScrap keeps its BOOLEAN type for the screen.
 CREATE PROCEDURE MM_spOrderF_Load(IN MRowID VARCHAR(20), IN IsTemp BOOLEAN)
 BEGIN
@@ -253,7 +254,9 @@ BEGIN
         'c.iDecUM2, c.Factor, c.Factor1, q.MarginPer, IFNULL(n.ScrapPer1, 0) AS ScrapPer, q.QtyUM1, q.QtyUM2, q.UMID, q.QtyUM, q.CostOM, ',
         'q.AmtBefVat, q.VatID, q.AmtOfVat, q.AmtBefVat + q.AmtOfVat AS AmtAftVat, q.MachineID, q.DateTime1, q.DateTime2, q.WorkHour, ',
         'q.VerID, q.IsScrap, q.Remark1, q.Remark2, q.ViewF3ID, CONCAT(q.FItemID, ''|'', q.FColorID, ''|'', q.FSizeID) AS ViewI3ID, ',
-        'IFNULL(s.DevDate, q.DateTime2) AS DevDateSO, q.iRow, 0 AS iLocked, IFNULL(c.UMID3, '''') AS UMID3, IFNULL(c.iDecUM3, 0) AS iDecUM3, ',
+        'IFNULL(s.DevDate, q.DateTime2) AS DevDateSO, q.iRow, IF(EXISTS (SELECT 1 FROM MM_tblProductF p WHERE p.MOMRowID = q.MRowID ',
+        'AND q.MRowID <> '''' AND p.FItemID = q.FItemID AND p.FColorID = q.FColorID AND p.FSizeID = q.FSizeID AND p.IsScrap = q.IsScrap), 2, 0) AS iLocked, ',
+        'IFNULL(c.UMID3, '''') AS UMID3, IFNULL(c.iDecUM3, 0) AS iDecUM3, ',
         'IFNULL(c.Factor3, 0) AS Factor3, q.QtyUM1 * IFNULL(c.Factor3, 0) AS QtyUM3, CAST(IFNULL(s.DevDate, ''9999-12-31'') AS DATETIME) AS Deadline, ',
         ''''' AS FrameID, '''' AS CellHint ',
         'FROM ', IF(IFNULL(IsTemp, 0), 'MM_tmpOrderF', 'MM_tblOrderF'), ' q ',
@@ -290,13 +293,15 @@ BEGIN
 END //
 
 -- The material lines of order MRowID (IsTemp: those staged under the session given as MRowID), with the item's units and the
--- product each serves (FItemID, from its ViewF3ID).
+-- product each serves (FItemID, from its ViewF3ID); iLocked 2 on a material that IM's stock lines took for the order.
 CREATE PROCEDURE MM_spOrderM_Load(IN MRowID VARCHAR(20), IN IsTemp BOOLEAN)
 BEGIN
     SELECT q.RowID, q.MRowID, q.SOMRowID, q.MPMRowID, q.SODRowID, q.DevDate, q.StoreID, q.MItemID, IFNULL(c.ItemName1, '') AS ItemName1,
            q.MColorID, q.MSizeID, q.MAbcID, q.MLotID, q.MLotID AS LotID, IFNULL(l.LotNo, '') AS LotNo, IFNULL(c.UMID1, '') AS UMID1,
            IFNULL(c.UMID2, '') AS UMID2, c.iDecUM1, c.iDecUM2, c.Factor1, q.LossPer, q.QtyUM1, q.QtyUM2, q.IsWrap, q.Remark1, q.Remark2,
-           q.ViewF3ID, SUBSTRING_INDEX(q.ViewF3ID, '|', 1) AS FItemID, q.iRow, 0 AS iLocked, IFNULL(c.UMID3, '') AS UMID3,
+           q.ViewF3ID, SUBSTRING_INDEX(q.ViewF3ID, '|', 1) AS FItemID, q.iRow,
+           IF(EXISTS (SELECT 1 FROM IM_tblEntryItem i WHERE i.MOMRowID = q.MRowID AND q.MRowID <> '' AND i.ItemID = q.MItemID
+                      AND i.ColorID = q.MColorID AND i.SizeID = q.MSizeID), 2, 0) AS iLocked, IFNULL(c.UMID3, '') AS UMID3,
            IFNULL(c.iDecUM3, 0) AS iDecUM3, IFNULL(c.Factor3, 0) AS Factor3, q.QtyUM1 * IFNULL(c.Factor3, 0) AS QtyUM3, '' AS CellHint
       FROM (SELECT m.RowID, m.MRowID, m.SOMRowID, m.MPMRowID, m.SODRowID, m.DevDate, m.StoreID, m.MItemID, m.MColorID, m.MSizeID, m.MAbcID,
                    m.MLotID, m.LossPer, m.QtyUM1, m.QtyUM2, m.IsWrap, m.Remark1, m.Remark2, m.ViewF3ID, m.iRow

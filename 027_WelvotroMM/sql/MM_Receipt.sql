@@ -133,7 +133,8 @@ END //
 -- The product, scrap and service lines of receipt MRowID (IsTemp: those staged under the session given as MRowID), with the item's
 -- units and the order's number; IsScrap (a Boolean) and iItem (a byte) as their tables hold them, since the screen's line split reads
 -- them by type (a UNION would widen them). RItemID is the item of the sales order line (else the line's own), which OF's double-click
--- compares; the lines keep no label (IdentityID) and no scale flag (IsScale), since their save passes neither.
+-- compares; the lines keep no label (IdentityID) and no scale flag (IsScale), since their save passes neither; iLocked 2 on an OF
+-- line that an invoice (OI) took.
 CREATE PROCEDURE MM_spProductF_Load(IN MRowID VARCHAR(20), IN IsTemp BOOLEAN)
 BEGIN
     DROP TEMPORARY TABLE IF EXISTS MM_tmpLoadF;
@@ -146,7 +147,9 @@ BEGIN
            q.ViewF3ID, q.iRow, IFNULL(c.ItemName1, '') AS ItemName1, IFNULL(c.UMID1, '') AS UMID1, IFNULL(c.UMID2, '') AS UMID2, IFNULL(c.UMID3, '') AS UMID3,
            IFNULL(c.iDecUM1, 0) AS iDecUM1, IFNULL(c.iDecUM2, 0) AS iDecUM2, IFNULL(c.iDecUM3, 0) AS iDecUM3, IFNULL(c.Factor1, 1) AS Factor1,
            IFNULL(c.Factor3, 0) AS Factor3, IFNULL(c.IsColor, 0) AS IsColor, IFNULL(c.IsSize, 0) AS IsSize, c.iItem, IFNULL(o.OrderID, '') AS MOID,
-           IFNULL(l.LotNo, '') AS LotNo, 0 AS iLocked, '' AS CellHint, IFNULL(d.ItemID, q.FItemID) AS RItemID, '' AS IdentityID, 0 AS IsScale
+           IFNULL(l.LotNo, '') AS LotNo, IF(EXISTS (SELECT 1 FROM OM_tblInvoiceItem v WHERE v.OFMRowID = q.MRowID AND q.MRowID <> ''
+           AND v.FItemID = q.FItemID AND v.FColorID = q.FColorID AND v.FSizeID = q.FSizeID), 2, 0) AS iLocked, '' AS CellHint,
+           IFNULL(d.ItemID, q.FItemID) AS RItemID, '' AS IdentityID, 0 AS IsScale
       FROM MM_tmpLoadF q
       LEFT JOIN CL_tblItemList c ON c.ItemID = q.FItemID LEFT JOIN MM_tblOrder o ON o.MRowID = q.MOMRowID
       LEFT JOIN CL_tblItemLot l ON l.LotID = q.LotID LEFT JOIN SM_tblOrderItem d ON d.RowID = q.SODRowID
@@ -178,8 +181,8 @@ END //
 CREATE PROCEDURE MM_spProductM_Load(IN MRowID VARCHAR(20), IN IsTemp BOOLEAN)
 BEGIN
     SELECT q.*, IFNULL(c.ItemName1, '') AS ItemName1, IFNULL(c.UMID1, '') AS UMID1, IFNULL(c.UMID2, '') AS UMID2, IFNULL(c.UMID3, '') AS UMID3,
-           IFNULL(c.iDecUM1, 0) AS iDecUM1, IFNULL(c.iDecUM2, 0) AS iDecUM2, IFNULL(c.Factor1, 1) AS Factor1, IFNULL(c.Factor3, 0) AS Factor3,
-           IFNULL(c.IsColor, 0) AS IsColor, IFNULL(c.IsSize, 0) AS IsSize, IFNULL(o.OrderID, '') AS MOID, IFNULL(l.LotNo, '') AS LotNo,
+           IFNULL(c.iDecUM1, 0) AS iDecUM1, IFNULL(c.iDecUM2, 0) AS iDecUM2, IFNULL(c.iDecUM3, 0) AS iDecUM3, IFNULL(c.Factor1, 1) AS Factor1,
+           IFNULL(c.Factor3, 0) AS Factor3, IFNULL(c.IsColor, 0) AS IsColor, IFNULL(c.IsSize, 0) AS IsSize, IFNULL(o.OrderID, '') AS MOID, IFNULL(l.LotNo, '') AS LotNo,
            SUBSTRING_INDEX(q.ViewF3ID, '|', 1) AS FItemID, 0 AS iLocked, '' AS CellHint
       FROM (SELECT m.RowID, m.MRowID, m.SOMRowID, m.MPMRowID, m.MOMRowID, m.SODRowID, m.MItemID, m.MColorID, m.MSizeID, m.AbcID, m.LotID,
                    m.QtyUM1, m.QtyUM2, m.QtyUM3, m.CostUM1, m.CostUM2, m.CostAmt, m.StoreID, m.LocalID, m.IvmAcctID, m.OffAcctID, m.ProjID,

@@ -165,7 +165,7 @@ END //
 
 -- The lines of requirement MRowID, or (IsTemp) those staged under the SessionID given as MRowID, with the item's units; Deadline is
 -- the delivery date of the sales-order line the line comes from (none: no limit), and DevDateSO, which MR checks its due date against,
--- the same date (none: the line's own due date).
+-- the same date (none: the line's own due date); iLocked 2 on a line whose product an order (MO, OO) took of the requirement.
 CREATE PROCEDURE MM_spRequireItem_Load(IN MRowID VARCHAR(20), IN IsTemp BOOLEAN)
 BEGIN
     SELECT i.RowID, i.MRowID, i.SOMRowID, i.MPMRowID, i.SODRowID, i.StoreID, i.FItemID, IFNULL(c.ItemName1, '') AS ItemName1,
@@ -174,7 +174,8 @@ BEGIN
            IFNULL(c.Factor3, 1) AS Factor3, IFNULL(c.iDecUM1, 0) AS iDecUM1, IFNULL(c.iDecUM2, 0) AS iDecUM2, IFNULL(c.iDecUM3, 0) AS iDecUM3,
            i.QtyUM1, i.QtyUM2, i.QtyUM1 * IFNULL(c.Factor3, 0) AS QtyUM3, i.CostUM1, i.CostUM2, i.QtyUM1 * i.CostUM1 AS CostAmt,
            i.VerID, i.MachineID, i.DateTime1, i.DateTime2, IFNULL(s.DevDate, '9999-12-31') AS Deadline, IFNULL(s.DevDate, i.DateTime2) AS DevDateSO, i.WorkHour, i.Remark1,
-           i.Remark2, i.iRow, '' AS FrameID, 0 AS iLocked, '' AS CellHint
+           i.Remark2, i.iRow, '' AS FrameID, IF(EXISTS (SELECT 1 FROM MM_tblOrderF f WHERE f.MRMRowID = i.MRowID AND f.FItemID = i.FItemID
+           AND f.FColorID = i.FColorID AND f.FSizeID = i.FSizeID), 2, 0) AS iLocked, '' AS CellHint
       FROM MM_tblRequireItem i LEFT JOIN CL_tblItemList c ON c.ItemID = i.FItemID LEFT JOIN CL_tblItemLot l ON l.LotID = i.LotID
       LEFT JOIN SM_tblOrderItem s ON s.RowID = i.SODRowID
      WHERE NOT IFNULL(IsTemp, 0) AND i.MRowID = MRowID

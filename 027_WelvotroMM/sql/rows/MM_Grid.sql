@@ -1,11 +1,11 @@
--- MM's documents in the entry map (entry panel, numbering, closing; MP, MO and MR with their progress function), the production
--- orders, plans, requests and materials (CLIM) as the pickers list them, and the grid layouts and find bars of the plan (MP), order
--- (MO) and material clearing (MOC) screens and of the AP dialogs they open.
+-- MM's documents in the entry map (entry panel, numbering, closing; MP, MO and MR with their progress function; MN's norm by its
+-- version and date), the production orders, plans, requests and materials (CLIM) as the pickers list them, and the grid layouts and
+-- find bars of the plan (MP), order (MO) and material clearing (MOC) screens and of the AP dialogs they open.
 INSERT INTO AP_tblEntryMap (TransID, TblName, IDName, DateName) VALUES ('MP', 'MM_tblMaster', 'MasterID', 'MasterDate'),
 ('MO', 'MM_tblOrder', 'OrderID', 'OrderDate'), ('MR', 'MM_tblRequire', 'RequireID', 'RequireDate'),
 ('ME', 'GA_tblEntry', 'DocumentID', 'DocumentDate'), ('MI', 'GA_tblEntry', 'DocumentID', 'DocumentDate'),
 ('MF', 'GA_tblEntry', 'DocumentID', 'DocumentDate'), ('MM', 'MM_tblMove', 'DocumentID', 'DocumentDate'),
-('MW', 'MM_tblStatistic', 'DocumentID', 'DocumentDate');
+('MW', 'MM_tblStatistic', 'DocumentID', 'DocumentDate'), ('MN', 'MM_tblNorm', 'VerID', 'VerDate1');
 UPDATE AP_tblEntryMap m SET m.ProgrFn = CASE m.TransID WHEN 'MP' THEN 'MM_fnMasterProgr' WHEN 'MO' THEN 'MM_fnOrderProgr' ELSE 'MM_fnRequireProgr' END
  WHERE m.TransID IN ('MP', 'MO', 'MR');
 INSERT INTO CL_tblIDMap (CLID, TblName, KeyName, NameCol) VALUES ('MO', 'MM_vwOrderMO', 'OrderID', 'Memo1'),
@@ -99,6 +99,7 @@ INSERT INTO AP_tblFindBar (FindID, DataFind, DataField, DataType, DataCaption1, 
 ('MN', 'FItemID', 'ItemID', 4, N'Thành phẩm', 'Product', 'Like', 1), ('MN', 'FColorID', 'FColorID', 4, N'Màu TP', 'Colour', 'Like', 2),
 ('MN', 'FSizeID', 'FSizeID', 4, N'Cỡ TP', 'Size', 'Like', 3), ('MN', 'VerID', 'VerID', 4, N'Phiên bản', 'Version', 'Like', 4),
 ('MN', 'iApp', 'iApp', 1, N'Duyệt (3 đã duyệt)', 'Approval (3 approved)', '<=', 5),
+('MN', 'ItemGrpID', 'ItemGrpID', 4, N'Nhóm hàng', 'Item group', 'Like', 6),
 ('MNE', 'FItemID', 'FItemID', 4, N'Thành phẩm', 'Product', 'Like', 1), ('MNE', 'FVerID', 'FVerID', 4, N'Phiên bản', 'Version', 'Like', 2),
 ('MNE', 'MItemID', 'MItemID', 4, N'Nguyên liệu', 'Material', 'Like', 3), ('MNE', 'ItemGrpID', 'ItemGrpID', 4, N'Nhóm NL', 'Material group', 'Like', 4),
 ('MW', 'PeriodID', 'PeriodID', 4, N'Kỳ', 'Period', 'Like', 1), ('MW', 'DocumentID', 'DocumentID', 4, N'Số chứng từ', 'Number', 'Like', 2),
