@@ -233,7 +233,7 @@ BEGIN
         'IFNULL(l.LotNo, '''') AS LotNo, IF(q.QtyUM1 = 0, 0, q.CostAmt / q.QtyUM1) AS CostUM1, IF(q.QtyUM2 = 0, 0, q.CostAmt / q.QtyUM2) AS CostUM2, ',
         'IFNULL(c.ItemName1, '''') AS ItemName1, IFNULL(c.UMID1, '''') AS UMID1, IFNULL(c.UMID2, '''') AS UMID2, IFNULL(c.UMID3, '''') AS UMID3, ',
         'IFNULL(c.Factor1, 1) AS Factor1, IFNULL(c.Factor3, 1) AS Factor3, c.iDecUM1, c.iDecUM2, c.iDecUM3, IFNULL(c.IsLotSeri, 0) AS IsLotSeri, ',
-        '0 AS iLocked, '''' AS RSID, IFNULL(so.OrderID, '''') AS SOID FROM ', IF(IFNULL(IsTemp, 0), 'IM_tmpEntryItem', 'IM_tblEntryItem'), ' q ',
+        'IF(EXISTS (SELECT 1 FROM IM_tblConfirmItem f WHERE f.IVDRowID = q.RowID), 2, 0) AS iLocked, '''' AS RSID, IFNULL(so.OrderID, '''') AS SOID FROM ', IF(IFNULL(IsTemp, 0), 'IM_tmpEntryItem', 'IM_tblEntryItem'), ' q ',
         'LEFT JOIN CL_tblItemList c ON c.ItemID = q.ItemID LEFT JOIN CL_tblItemLot l ON l.LotID = q.LotID LEFT JOIN SM_tblOrder so ON so.MRowID = q.SOMRowID ',
         IF(IFNULL(IsTemp, 0), 'WHERE q.SessionID = ? AND q.IsDel = 0', 'WHERE q.MRowID = ?'), ' ORDER BY q.iRow');
     PREPARE IM_stmt FROM @IM_sql;

@@ -224,7 +224,9 @@ BEGIN
         'IFNULL(l.LotNo, '''') AS LotNo, IF(q.QtyUM1 = 0, 0, q.CostAmt / q.QtyUM1) AS CostUM1, IF(q.QtyUM2 = 0, 0, q.CostAmt / q.QtyUM2) AS CostUM2, ',
         'IFNULL(c.ItemName1, '''') AS ItemName1, IFNULL(c.UMID1, '''') AS UMID1, IFNULL(c.UMID2, '''') AS UMID2, IFNULL(c.UMID3, '''') AS UMID3, ',
         'IFNULL(c.Factor1, 1) AS Factor1, IFNULL(c.Factor3, 1) AS Factor3, IFNULL(c.iDecUM1, 2) AS iDecUM1, IFNULL(c.iDecUM2, 2) AS iDecUM2, ',
-        'IFNULL(c.iDecUM3, 2) AS iDecUM3, IFNULL(c.IsLotSeri, 0) AS IsLotSeri, 0 AS iLocked, '''' AS CellHint, IFNULL(so.OrderID, '''') AS SOID', IFNULL(Extra, ''), ' ',
+        'IFNULL(c.iDecUM3, 2) AS iDecUM3, IFNULL(c.IsLotSeri, 0) AS IsLotSeri, ',
+        'IF(EXISTS (SELECT 1 FROM IM_tblMoveItem n WHERE q.MRowID <> '''' AND n.IXMRowID = q.MRowID AND n.MRowID <> q.MRowID AND n.ItemID = q.ItemID) ',
+        'OR EXISTS (SELECT 1 FROM IM_tblConfirmItem f WHERE f.IVDRowID LIKE CONCAT(LEFT(q.RowID, 18), ''.%'')), 2, 0) AS iLocked, '''' AS CellHint, IFNULL(so.OrderID, '''') AS SOID', IFNULL(Extra, ''), ' ',
         ' FROM (SELECT q.* ', `From`, ') q', ' LEFT JOIN CL_tblItemList c ON c.ItemID = q.ItemID LEFT JOIN CL_tblItemLot l ON l.LotID = q.LotID LEFT JOIN SM_tblOrder so ON so.MRowID = q.SOMRowID ORDER BY q.iRow');
     PREPARE IM_stmt FROM @IM_sql;
     EXECUTE IM_stmt USING @IM_arg;

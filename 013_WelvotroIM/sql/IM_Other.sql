@@ -300,7 +300,8 @@ BEGIN
         'IFNULL(l.LotNo, '''') AS LotNo, IF(q.QtyUM1 = 0, 0, q.CostAmt / q.QtyUM1) AS CostUM1, IF(q.QtyUM2 = 0, 0, q.CostAmt / q.QtyUM2) AS CostUM2, ',
         'IFNULL(c.ItemName1, '''') AS ItemName1, IFNULL(c.UMID1, '''') AS UMID1, IFNULL(c.UMID2, '''') AS UMID2, IFNULL(c.UMID3, '''') AS UMID3, ',
         'IFNULL(c.Factor1, 1) AS Factor1, IFNULL(c.Factor3, 1) AS Factor3, IFNULL(c.iDecUM1, 2) AS iDecUM1, IFNULL(c.iDecUM2, 2) AS iDecUM2, ',
-        'IFNULL(c.iDecUM3, 2) AS iDecUM3, IFNULL(c.IsLotSeri, 0) AS IsLotSeri, 0 AS iLocked, '''' AS CellHint, '''' AS RSID, IFNULL(so.OrderID, '''') AS SOID ', ' FROM (SELECT q.* ', `From`, ') q',
+        'IFNULL(c.iDecUM3, 2) AS iDecUM3, IFNULL(c.IsLotSeri, 0) AS IsLotSeri, ',
+        'IF(EXISTS (SELECT 1 FROM IM_tblConfirmItem f WHERE f.IVDRowID = q.RowID), 2, 0) AS iLocked, '''' AS CellHint, '''' AS RSID, IFNULL(so.OrderID, '''') AS SOID ', ' FROM (SELECT q.* ', `From`, ') q',
         ' LEFT JOIN CL_tblItemList c ON c.ItemID = q.ItemID LEFT JOIN CL_tblItemLot l ON l.LotID = q.LotID LEFT JOIN SM_tblOrder so ON so.MRowID = q.SOMRowID ORDER BY q.IsImp, q.iRow');
     PREPARE IM_stmt FROM @IM_sql;
     EXECUTE IM_stmt USING @IM_arg;
@@ -819,7 +820,9 @@ CREATE PROCEDURE IM_spMasterItem_Load(IN MRowID VARCHAR(20), IN IsTemp BOOLEAN)
 BEGIN
     SELECT i.RowID, i.DepartID, i.StaffID, i.MachineID, i.SpotID, i.ItemID, IFNULL(c.ItemName1, '') AS ItemName1, i.ColorID, i.SizeID,
            i.StoreID, IFNULL(c.UMID1, '') AS UMID1, IFNULL(c.UMID2, '') AS UMID2, IFNULL(c.Factor1, 1) AS Factor1, IFNULL(c.iDecUM1, 2) AS iDecUM1,
-           IFNULL(c.iDecUM2, 2) AS iDecUM2, i.QtyUM1, i.QtyUM2, i.QtyBA1, i.QtyBA2, i.DevDate, i.Remark1, i.Remark2, i.iRow, 0 AS iLocked
+           IFNULL(c.iDecUM2, 2) AS iDecUM2, i.QtyUM1, i.QtyUM2, i.QtyBA1, i.QtyBA2, i.DevDate, i.Remark1, i.Remark2, i.iRow,
+           IF(EXISTS (SELECT 1 FROM IM_tblMasterItem x JOIN PM_tblRequestItem q ON q.IPMRowID = x.MRowID AND q.ItemID = x.ItemID
+                       AND q.ColorID = x.ColorID AND q.SizeID = x.SizeID WHERE x.RowID = i.RowID), 2, 0) AS iLocked
       FROM (SELECT x.RowID, x.DepartID, x.StaffID, x.MachineID, x.SpotID, x.ItemID, x.ColorID, x.SizeID, x.StoreID, x.QtyUM1, x.QtyUM2,
                    x.QtyBA1, x.QtyBA2, x.DevDate, x.Remark1, x.Remark2, x.iRow FROM IM_tblMasterItem x WHERE NOT IFNULL(IsTemp, 0) AND x.MRowID = MRowID
             UNION ALL

@@ -1,7 +1,7 @@
 -- Stock requisitions of IM (IM_clsRequire: IS to issue, IR to receive; TransIV the voucher that carries them out, TransRQ the
 -- source it asks for). The header is the general entry (GA_tblEntry) with IM_tblRequire; IM_tblRequireItem the lines,
 -- IM_tmpRequireItem those a save stages under its SessionID. ProgrRS: the share (%) of the lines' quantity that stock vouchers
--- (IM_tblEntryItem.IRSRowID, IM_tblMoveItem.IRSRowID) have carried out.
+-- (IM_tblEntryItem.IRSRowID, IM_tblMoveItem.IRSRowID) and receipts (PM_tblReceiveItem.IRSRowID) have carried out.
 
 CREATE TABLE IM_tblRequire (
     MRowID      VARCHAR(20)  NOT NULL PRIMARY KEY,
@@ -51,7 +51,7 @@ CREATE TABLE IM_tblRequireItem (
     MachineID VARCHAR(50)   NOT NULL DEFAULT '',
     Remark1   VARCHAR(250)  NOT NULL DEFAULT '',
     Remark2   VARCHAR(250)  NOT NULL DEFAULT '',
-    ViewF3ID  VARCHAR(50)   NOT NULL DEFAULT '',
+    ViewF3ID  VARCHAR(160)  NOT NULL DEFAULT '',
     iRow      INT           NOT NULL DEFAULT 0,
     KEY (MRowID)
 );
@@ -67,7 +67,15 @@ CREATE FUNCTION IM_fnQtyRS(pRowID VARCHAR(20)) RETURNS DECIMAL(18,4) READS SQL D
 BEGIN
     RETURN IFNULL((SELECT SUM(i.QtyUM1) FROM IM_tblEntryItem i
                     WHERE i.IRSRowID = pRowID AND NOT EXISTS (SELECT 1 FROM IM_tblMove m WHERE m.MRowID = i.MRowID)), 0)
-         + IFNULL((SELECT SUM(m.QtyUM1) FROM IM_tblMoveItem m WHERE m.IRSRowID = pRowID), 0);
+         + IFNULL((SELECT SUM(m.QtyUM1) FROM IM_tblMoveItem m WHERE m.IRSRowID = pRowID), 0)
+         + IFNULL((SELECT SUM(p.QtyUM1) FROM PM_tblReceiveItem p WHERE p.IRSRowID = pRowID), 0);
+END //
+
+-- How far requisition MRowID is carried out (%): the share of its lines' quantity that later documents took (IM_fnQtyRS).
+CREATE FUNCTION IM_fnRequireProgr(MRowID VARCHAR(20)) RETURNS DECIMAL(18,2) READS SQL DATA
+BEGIN
+    RETURN IFNULL((SELECT LEAST(100, ROUND(100 * SUM(LEAST(i.QtyUM1, IM_fnQtyRS(i.RowID))) / NULLIF(SUM(i.QtyUM1), 0)))
+                     FROM IM_tblRequireItem i WHERE i.MRowID = MRowID), 0);
 END //
 
 -- The requisitions of TransID, or meant for the document TransID (TransIV) a picker fills, that Where (alias R) selects.
@@ -79,8 +87,7 @@ BEGIN
         'q.AssignTo, q.TransRQ, q.TransIV, q.IEModeID, q.ObjectID2, q.DevTruckID, q.DevAddrID, q.DevShipNo, q.DevDate, q.DevDate1, q.DevDate2, ',
         'q.ContDate, q.DeclDate, q.DevAddr, q.DevRequirer, q.DevShipper, q.DevReceiver, q.DevChecker, q.DevDriver, q.DevRemark, ',
         'DATE_FORMAT(e.DocumentDate, ''%Y/%m'') AS PeriodID, 0 AS Inherited, ',
-        'IFNULL((SELECT LEAST(100, ROUND(100 * SUM(LEAST(i.QtyUM1, IM_fnQtyRS(i.RowID))) / NULLIF(SUM(i.QtyUM1), 0))) ',
-        'FROM IM_tblRequireItem i WHERE i.MRowID = e.MRowID), 0) AS ProgrRS ',
+        'IM_fnRequireProgr(e.MRowID) AS ProgrRS ',
         'FROM GA_tblEntry e JOIN IM_tblRequire q ON q.MRowID = e.MRowID LEFT JOIN CL_tblObjectList o ON o.ObjectID = e.ObjectID ',
         'WHERE e.TransID = ? OR q.TransIV = ? OR IFNULL(?, '''') = '''') R ', IFNULL(`Where`, ''), ' ORDER BY R.DocumentDate, R.DocumentID');
     PREPARE IM_stmt FROM @IM_sql;
@@ -155,7 +162,7 @@ CREATE PROCEDURE IM_spRequireTmp_Save(IN SessionID VARCHAR(20), IN RowID VARCHAR
     IN MPMRowID VARCHAR(20), IN POMRowID VARCHAR(20), IN MOMRowID VARCHAR(20), IN EOMRowID VARCHAR(20), IN IRSDRowID VARCHAR(20),
     IN SODRowID VARCHAR(20), IN ItemID VARCHAR(50), IN ColorID VARCHAR(50), IN SizeID VARCHAR(50), IN AbcID VARCHAR(50), IN LotID VARCHAR(50),
     IN QtyUM1 DECIMAL(18,4), IN QtyUM2 DECIMAL(18,4), IN QtyUM3 DECIMAL(18,4), IN StoreID VARCHAR(50), IN LocalID VARCHAR(50),
-    IN MachineID VARCHAR(50), IN Remark1 VARCHAR(250), IN Remark2 VARCHAR(250), IN ViewF3ID VARCHAR(50), IN iRow INT, IN RowState VARCHAR(10))
+    IN MachineID VARCHAR(50), IN Remark1 VARCHAR(250), IN Remark2 VARCHAR(250), IN ViewF3ID VARCHAR(160), IN iRow INT, IN RowState VARCHAR(10))
 BEGIN
     IF IFNULL(RowState, '') = 'Deleted' THEN
         IF IFNULL(RowID, '') <> '' THEN REPLACE INTO IM_tmpRequireItem (SessionID, RowID, IsDel) VALUES (SessionID, RowID, 1); END IF;
@@ -180,7 +187,7 @@ BEGIN
         'IFNULL(c.UMID1, '''') AS UMID1, IFNULL(c.UMID2, '''') AS UMID2, IFNULL(c.UMID3, '''') AS UMID3, IFNULL(c.Factor1, 1) AS Factor1, ',
         'IFNULL(c.Factor3, 1) AS Factor3, IFNULL(c.iDecUM1, 2) AS iDecUM1, IFNULL(c.iDecUM2, 2) AS iDecUM2, IFNULL(c.iDecUM3, 2) AS iDecUM3, ',
         'IFNULL(c.IsLotSeri, 0) AS IsLotSeri, IM_fnQtyRS(q.RowID) AS QtyUM1RS, CAST(0 AS DECIMAL(18,4)) AS QtyUM1MO, ',
-        'CAST(0 AS DECIMAL(18,4)) AS QtyUM1OR, CAST(0 AS DECIMAL(18,4)) AS QtyUM1RM, IF(IM_fnQtyRS(q.RowID) <> 0, 1, 0) AS iLocked, ',
+        'CAST(0 AS DECIMAL(18,4)) AS QtyUM1OR, CAST(0 AS DECIMAL(18,4)) AS QtyUM1RM, IF(IM_fnQtyRS(q.RowID) <> 0, 2, 0) AS iLocked, ',
         ''''' AS CellHint ', ' FROM (SELECT q.* ', `From`, ') q',
         ' LEFT JOIN CL_tblItemList c ON c.ItemID = q.ItemID LEFT JOIN CL_tblItemLot l ON l.LotID = q.LotID ORDER BY q.iRow');
     PREPARE IM_stmt FROM @IM_sql;

@@ -114,8 +114,8 @@ END //
 CREATE PROCEDURE IM_spViewScale_Load()
 BEGIN
     SELECT g.ItemGrpID, g.ItemGrpName1, IFNULL(v.CostAcctID, '') AS CostAcctID, IFNULL(v.ProjID, '') AS ProjID, IFNULL(v.JobID, '') AS JobID,
-           FALSE AS IsProj, FALSE AS IsJob
-      FROM CL_tblItemGrp g LEFT JOIN IM_tblViewScale v ON v.ItemGrpID = g.ItemGrpID
+           IFNULL(a.IsProj, 0) + 0 AS IsProj, IFNULL(a.IsJob, 0) + 0 AS IsJob
+      FROM CL_tblItemGrp g LEFT JOIN IM_tblViewScale v ON v.ItemGrpID = g.ItemGrpID LEFT JOIN CL_tblAccountList a ON a.AccountID = v.CostAcctID
      ORDER BY g.ItemGrpID;
 END //
 
