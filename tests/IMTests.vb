@@ -1165,6 +1165,37 @@ Public Class IMTests
         Assert.Equal({"T9MTR", Item & " 4"}, {Session.Find(Of Control)(screen, "slkDevTruckID").Text, lines.GetRowCellValue(0, "ItemID") & " " & CDec(lines.GetRowCellValue(0, "QtyUM1")).ToString("0.##")})
     End Sub
 
+    ' An approved IS of which a delivery note (SI) took 4 of 10: a user who is no administrator can't withdraw its approval, an
+    ' administrator still can.
+    <Fact>
+    Public Sub Requisition_TakenByADeliveryKeepsItsApprovalFromANonAdministrator()
+        Clear()
+        Exec("INSERT INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, BranchID, TransID, iApp, CreatorID) VALUES ('T9MIS', 'T9MIS-1', CURDATE(), '" & JS_BranchID & "', 'IS', 3, '" & JS_LoginID & "'), " &
+             "('T9MSI', 'T9MSI-1', CURDATE(), '" & JS_BranchID & "', 'SI', 3, '" & JS_LoginID & "')")
+        Exec("INSERT INTO IM_tblRequire (MRowID, TransIV, DevDate, DevDate1, DevDate2, ContDate, DeclDate) VALUES ('T9MIS', 'IE', CURDATE(), NOW(), NOW(), CURDATE(), CURDATE())")
+        Exec("INSERT INTO IM_tblRequireItem (RowID, MRowID, ItemID, StoreID, QtyUM1) VALUES ('T9MISL', 'T9MIS', '" & Item & "', '" & S1 & "', 10)")
+        Exec("INSERT INTO IM_tblEntryItem (RowID, MRowID, IRSRowID, ItemID, StoreID, QtyUM1) VALUES ('T9MSIL', 'T9MSI', 'T9MISL', '" & Item & "', '" & S1 & "', 4)")
+        Exec("REPLACE INTO AD_tblApproval (MRowID, BranchID, TransID, UserID, iLevel) VALUES ('T9MISA', '" & JS_BranchID & "', 'IS', '" & JS_LoginID & "', 1)")
+        Exec("DELETE FROM AP_tblApprovedLog WHERE MRowID = 'T9MIS'")
+        Exec("INSERT INTO AP_tblApprovedLog (TransID, MRowID, BranchID, iApp, CreatorID) VALUES ('IS', 'T9MIS', '" & JS_BranchID & "', 1, '" & JS_LoginID & "')")
+        Dim screen = Session.Open("IS")
+        Session.Find(Of GridView)(screen, "dgvList").FocusedRowHandle = Array.IndexOf(Listed(screen, "DocumentID"), "T9MIS-1")
+        Dim group = Session.Find(Of DevExpress.XtraEditors.GroupControl)(screen, "grbList")
+        group.PerformCustomButtonClick(group.CustomHeaderButtons.Cast(Of DevExpress.XtraEditors.ButtonPanel.IBaseButton).First(Function(b) "Status".Equals(b.Properties.Tag)))
+        Dim bar = Session.Find(Of Welvotro.AP.AP_EntryBar)(screen.MdiParent, "AP_EntryBar")
+        Dim admin = JS_IsAdmin, withdraw As New List(Of Boolean)
+        Try
+            For Each isAdmin In {False, True}
+                JS_IsAdmin = isAdmin
+                OnDialog(Of Welvotro.AP.AP_frmApproval)(Sub(f) withdraw.Add(Session.Find(Of Welvotro.Libs.JS_RadioGroup)(f, "optApp").Properties.Items(2).Enabled),
+                                                        Sub() Session.Press(bar, "btnApproval"))
+            Next
+        Finally
+            JS_IsAdmin = admin
+        End Try
+        Assert.Equal({False, True}, withdraw)
+    End Sub
+
     ' IU's picker lists the lines of the receipts (II) of its branch and store left to confirm, and IU confirms the line ticked.
     <Fact>
     Public Sub ReceiptConfirmation_ItsPickerBringsTheReceiptLinesAndSaves()

@@ -879,6 +879,36 @@ Public Class MMTests
         Exec("DELETE i, r FROM MM_tblRequire r JOIN MM_tblRequireItem i ON i.MRowID = r.MRowID WHERE i.SODRowID = 'T38SD1'")
     End Sub
 
+    ' MO's sales order picker: a product whose key is 25 characters long (item|colour|size past 20) comes in whole.
+    <Fact>
+    Public Sub SalesOrderPicker_TakesALongProductWhole()
+        Dim longItem = "T38P-" & New String("L"c, 20)
+        Exec("REPLACE INTO CL_tblItemList (ItemID, ItemName1, UMID, UMID1, Factor, Factor1, iItem, StageID) VALUES ('" & longItem & "', 'Áo dài thử', 'CAI', 'CAI', 1, 1, 7, 'T38S1')")
+        Exec("INSERT IGNORE INTO CL_tblPMStage (StageID, StageName1) VALUES ('T38S1', 'Cắt thử')")
+        Exec("REPLACE INTO SM_tblOrder (MRowID, OrderID, OrderDate) VALUES ('T38SOL', 'T38SO-L', CURDATE())")
+        Exec("REPLACE INTO SM_tblOrderItem (RowID, MRowID, ItemID, ColorID, SizeID, QtyUM1, DevDate) VALUES ('T38SDL', 'T38SOL', '" & longItem & "', '', '', 12, CURDATE())")
+        JS_dtItem = Nothing
+        Dim screen = Session.Open("MO")
+        Session.Press(Session.Find(Of Control)(screen, "JS_ActionBar1"), "btnAdd")
+        Session.Enter(screen, "cmbStageID", "T38S1")
+        Dim direct = Welvotro.AP.AP_Shared.SetupMM.IsDirectSO
+        Welvotro.AP.AP_Shared.SetupMM.IsDirectSO = True
+        Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabDetail")
+        tabs.GetType().GetMethod("RaiseHeaderButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(tabs, {tabs.CustomHeaderButtons.Cast(Of Object).Single(Function(b) "Tool".Equals(CObj(b).Tag))})
+        Try
+            OnDialog(Of MM.MM_frmOrderGSO)(Sub() Session.Press(screen, "btnCSO"), Sub(f)
+                                                                                 Session.Enter(f, "txtSOID", "T38SO-L")
+                                                                                 Session.Press(f, "btnCalc")
+                                                                                 Session.Find(Of GridView)(f, "dgvItem").SelectRow(0)
+                                                                                 Session.Press(f, "btnOK")
+                                                                             End Sub)
+        Finally
+            Welvotro.AP.AP_Shared.SetupMM.IsDirectSO = direct
+        End Try
+        Dim lines = Session.Find(Of GridView)(screen, "dgvItemF")
+        Assert.Equal({longItem & "|12"}, Enumerable.Range(0, lines.RowCount).Select(Function(i) lines.GetRowCellValue(i, "FItemID") & "|" & CDec(lines.GetRowCellValue(i, "QtyUM1")).ToString("0")))
+    End Sub
+
     ' MO's and MR's plan pickers (their tools' plan number button): the approved plan is listed, its line still to take is offered, split
     ' into production and outsourcing (the product's group outsourced: 50 to outsource, 20 taken by an outsourcing order or request, 30
     ' left), and the line ticked comes in as the document's product line.
