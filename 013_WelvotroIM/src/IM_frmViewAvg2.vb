@@ -85,7 +85,7 @@ Public Class IM_frmViewAvg2
                     ' A hidden column is shown so its error can be seen.
                     dgvList.Columns("CostAcctID").Visible = True
                 End If
-                ' IsProj and IsJob come from the chosen account in CellValueChanged.
+                ' IsProj and IsJob come from the row's account: on load, and from the chosen one in CellValueChanged.
                 If .Item("IsProj") = 1 Then
                     If Libs.JS_Funs.JS_IsNull(.Item("ProjID"), "").Equals("") Then
                         .SetColumnError("ProjID", "Ô (Cell) này bắt buộc nhập.")
