@@ -120,6 +120,7 @@ END //
 
 -- The note's lines with their order links and remarks and the item's name and units (IsTemp: those staged under the session
 -- given as MRowID in SM_tblDeliveryTmp). The flags come as numbers: the union makes them TINYINT(4), which a new line would leave null.
+-- iLocked 2 on a line that an invoice SV took: the screen keeps its item and unit and refuses its delete.
 CREATE PROCEDURE SM_spDeliveryItem_Load(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN MRowID VARCHAR(20), IN IsTemp BOOLEAN)
 BEGIN
     SELECT d.RowID, d.MRowID, d.SOMRowID, d.SODRowID, d.IRSRowID, d.SIMRowID, d.ItemID,
@@ -130,7 +131,8 @@ BEGIN
            IFNULL(i.iDecUM, 0) AS iDecUM, IFNULL(i.iDecUM1, 0) AS iDecUM1, IFNULL(i.iDecUM2, 0) AS iDecUM2, IFNULL(i.iDecUM3, 0) AS iDecUM3, d.QtyUM, d.QtyUM1, d.QtyUM2, d.QtyUM3, d.UnitUM,
            d.OrglAmt, d.BaseAmt, d.PercentDis, d.OrglAmtDis, d.BaseAmtDis, d.OrglAmtBefVat, d.BaseAmtBefVat, d.VatID, d.OrglAmtVat,
            d.BaseAmtVat, d.OrglAmtBefVat + d.OrglAmtVat AS OrglAmtAftVat, d.BaseAmtBefVat + d.BaseAmtVat AS BaseAmtAftVat, d.StoreID,
-           d.LocalID, d.IvmAcctID, d.OffAcctID, d.SaleAcctID, d.DisAcctID, d.ProjID, d.SignalID, '' AS FrameID, 0 AS iLocked,
+           d.LocalID, d.IvmAcctID, d.OffAcctID, d.SaleAcctID, d.DisAcctID, d.ProjID, d.SignalID, '' AS FrameID,
+           IF(EXISTS (SELECT 1 FROM SM_tblInvoiceItem v WHERE v.RowID = d.RowID AND v.MRowID <> ''), 2, 0) AS iLocked,
            IFNULL(s.OrderID, '') AS SOID, CAST(d.IsScale AS SIGNED) AS IsScale, CAST(d.IsFixed AS SIGNED) AS IsFixed, CAST(d.IsGift AS SIGNED) AS IsGift, d.RdRowID,
            d.CostUM1, d.CostUM2, d.CostAmt, d.Remark1, d.Remark2, d.Label, d.iRow
       FROM (SELECT t.RowID, t.MRowID, t.SOMRowID, t.SODRowID, t.IRSRowID, t.SIMRowID, t.ItemID, t.ColorID, t.SizeID, t.AbcID, t.LotID,

@@ -56,17 +56,30 @@ CREATE TABLE SM_tblMasterPattern (
 
 DELIMITER //
 
+-- How far plan MRowID is carried out, in percent of its lines' first-unit quantity that production's master plans took (MM_tblMasterR
+-- by SMMRowID and SODRowID): AP_tblEntryMap's ProgrFn for the approval's withdraw rule.
+CREATE FUNCTION SM_fnMasterProgr(MRowID VARCHAR(20)) RETURNS DECIMAL(18,2)
+    READS SQL DATA
+BEGIN
+    RETURN IFNULL(LEAST(100, ROUND((SELECT SUM(r.QtyUM1) FROM MM_tblMasterR r WHERE r.SMMRowID = MRowID AND r.SMMRowID <> ''
+                                       AND r.SODRowID IN (SELECT i.SODRowID FROM SM_tblMasterItem i WHERE i.MRowID = MRowID)) * 100
+                                   / NULLIF((SELECT SUM(i.QtyUM1) FROM SM_tblMasterItem i WHERE i.MRowID = MRowID), 0), 2)), 0);
+END //
+
 -- The plans (alias M) with the share of their lines' quantity already delivered (ProgrSM, percent, from the delivery notes' lines
--- that carry the same order lines).
+-- that carry the same order lines). iColor, on UserID's own plans, is the state SO's list colours (SM_fnOrderColor) by the plan's
+-- approval and its end date Date2: 0 closed, 2 awaiting approval, 3 not yet due, 4 due today, 5 overdue.
 CREATE PROCEDURE SM_spMaster_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
-    SET @SM_sql = CONCAT('SELECT M.* FROM (SELECT m.*, DATE_FORMAT(m.MasterDate, ''%Y/%m'') AS PeriodID, 0 AS iColor, ',
+    SET @SM_sql = CONCAT('SELECT M.* FROM (SELECT m.*, DATE_FORMAT(m.MasterDate, ''%Y/%m'') AS PeriodID, ',
+        'IF(m.CreatorID = ?, CASE WHEN m.iClosed <> 0 THEN 0 WHEN m.iApp < 3 THEN 2 WHEN DATE(m.Date2) > CURDATE() THEN 3 ',
+        'WHEN DATE(m.Date2) = CURDATE() THEN 4 WHEN DATE(m.Date2) < CURDATE() THEN 5 ELSE 0 END, 0) AS iColor, ',
         'IFNULL((SELECT ROUND(100 * LEAST(1, IFNULL(SUM(d.QtyUM1), 0) / NULLIF(SUM(i.QtyUM1), 0)), 0) FROM SM_tblMasterItem i ',
         'LEFT JOIN SM_tblDeliverySub s ON s.SODRowID = i.SODRowID AND i.SODRowID <> '''' LEFT JOIN SM_tblDeliveryItem d ON d.RowID = s.RowID ',
         'WHERE i.MRowID = m.MRowID), 0) AS ProgrSM, ',
         '(SELECT IFNULL(SUM(i.QtyUM1 * IFNULL(o.UnitUM, 0)), 0) FROM SM_tblMasterItem i LEFT JOIN SM_tblOrderItem o ON o.RowID = i.SODRowID ',
         'WHERE i.MRowID = m.MRowID) AS OrglAmt FROM SM_tblMaster m) M ', IFNULL(`Where`, ''), ' ORDER BY M.MasterDate, M.MasterID');
-    PREPARE SM_stmt FROM @SM_sql; EXECUTE SM_stmt; DEALLOCATE PREPARE SM_stmt;
+    PREPARE SM_stmt FROM @SM_sql; EXECUTE SM_stmt USING UserID; DEALLOCATE PREPARE SM_stmt;
 END //
 
 -- The plan of number SMID (MM_clsMaster.InfoSM_Get).
@@ -113,7 +126,8 @@ BEGIN
 END //
 
 -- The plan's lines (IsTemp: those staged under the session given as MRowID) with their order, item, units and the order line's
--- price (OrglAmt, BaseAmt: the planned first-unit quantity at it).
+-- price (OrglAmt, BaseAmt: the planned first-unit quantity at it); iLocked 2 on a line that production's master plans took
+-- (MM_tblMasterR by SMMRowID and SODRowID).
 CREATE PROCEDURE SM_spMasterItem_Load(IN MRowID VARCHAR(20), IN IsTemp BOOLEAN)
 BEGIN
     SELECT d.RowID, d.MRowID, d.SOMRowID, d.SODRowID, IFNULL(s.OrderID, '') AS OrderID, IFNULL(s.ObjectID, '') AS ObjectID,
@@ -122,7 +136,7 @@ BEGIN
            IFNULL(c.Factor3, 1) AS Factor3, IFNULL(c.UMID, '') AS UMID, IFNULL(c.Factor, 1) AS Factor, IFNULL(c.iDecUM, 0) AS iDecUM,
            IFNULL(c.iDecUM1, 0) AS iDecUM1, IFNULL(c.iDecUM2, 0) AS iDecUM2, IFNULL(c.iDecUM3, 0) AS iDecUM3, IFNULL(o.QtyUM1, 0) AS SOQtyUM1, d.DevDate, d.QtyUM1, d.QtyUM2, d.QtyUM3, d.ContNo,
            d.Remark1, d.Remark2, d.iRow, d.QtyUM1 * IFNULL(o.UnitUM, 0) AS OrglAmt, d.QtyUM1 * IFNULL(o.UnitUM, 0) * IFNULL(s.OrglRate, 1) AS BaseAmt,
-           0 AS T07R, 0 AS iLocked
+           0 AS T07R, IF(d.MRowID <> '' AND EXISTS (SELECT 1 FROM MM_tblMasterR r WHERE r.SMMRowID = d.MRowID AND r.SODRowID = d.SODRowID), 2, 0) AS iLocked
       FROM (SELECT t.RowID, '' AS MRowID, t.SOMRowID, t.SODRowID, t.DevDate, t.QtyUM1, t.QtyUM2, t.QtyUM3, t.ContNo, t.Remark1, t.Remark2, t.iRow
               FROM SM_tblMasterTmp t WHERE IsTemp AND t.SessionID = MRowID
             UNION ALL

@@ -181,7 +181,8 @@ BEGIN
 END //
 
 -- The order's lines (IsTemp: those staged under the session given as MRowID), with the item's name, stock units and decimals;
--- ViewI3ID is the key MM_spNorm_Stt's ViewF3ID gives (AP_clsNormStatus).
+-- ViewI3ID is the key MM_spNorm_Stt's ViewF3ID gives (AP_clsNormStatus). iLocked is 2 on a line that a later document took (a
+-- delivery note or return, a child order, a master plan of production or delivery): the screen keeps its item and refuses its delete.
 CREATE PROCEDURE SM_spOrderItem_Load(IN UserID VARCHAR(20), IN MRowID VARCHAR(20), IN IsTemp BOOLEAN)
 BEGIN
     SELECT d.RowID, d.MRowID, d.SOMRowID, d.SQMRowID, d.SODRowID, d.SQDRowID, d.DevDate, d.LtdDate, d.StoreID, d.ItemID,
@@ -189,7 +190,10 @@ BEGIN
            d.ColorID, d.SizeID, d.AbcID, d.UMID, IFNULL(i.UMID1, '') AS UMID1, IFNULL(i.UMID2, '') AS UMID2,
            IFNULL(i.UMID3, '') AS UMID3, IFNULL(i.Factor, 1) AS Factor, IFNULL(i.Factor1, 1) AS Factor1,
            IFNULL(i.Factor3, 1) AS Factor3, IFNULL(i.iDecUM, 0) AS iDecUM, IFNULL(i.iDecUM1, 0) AS iDecUM1, IFNULL(i.iDecUM2, 0) AS iDecUM2,
-           IFNULL(i.iDecUM3, 0) AS iDecUM3, '' AS FrameID, 0 AS iLocked, d.QtyUM, d.QtyUM1, d.QtyUM2, d.QtyUM3, d.UnitUM, d.OrglAmt, d.BaseAmt,
+           IFNULL(i.iDecUM3, 0) AS iDecUM3, '' AS FrameID,
+           IF(EXISTS (SELECT 1 FROM SM_tblDeliverySub b WHERE b.SODRowID = d.RowID) OR EXISTS (SELECT 1 FROM SM_tblOrderItem c WHERE c.SODRowID = d.RowID)
+              OR EXISTS (SELECT 1 FROM MM_tblMasterR r WHERE r.SODRowID = d.RowID) OR EXISTS (SELECT 1 FROM SM_tblMasterItem m WHERE m.SODRowID = d.RowID), 2, 0) AS iLocked,
+           d.QtyUM, d.QtyUM1, d.QtyUM2, d.QtyUM3, d.UnitUM, d.OrglAmt, d.BaseAmt,
            d.PercentDis, d.OrglAmtDis, d.BaseAmtDis, d.OrglAmtBefVat, d.BaseAmtBefVat, d.VatID, d.OrglAmtVat, d.BaseAmtVat,
            d.OrglAmtBefVat + d.OrglAmtVat AS OrglAmtAftVat, d.BaseAmtBefVat + d.BaseAmtVat AS BaseAmtAftVat,
            d.Margin1, d.Margin2, d.Remark1, d.Remark2, d.SignalID, d.IsReserve <> 0 AS IsReserve, d.Label, d.iRow,

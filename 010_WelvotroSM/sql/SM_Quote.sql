@@ -87,11 +87,14 @@ BEGIN
 END //
 
 -- The quote list of SM_frmQuote (alias Q in the screen's Where), with the fields its header binds and its lines' totals: the quotes
--- of TransID; a picker passing another kind (SO's, SM_clsOrderGet) gets every quote.
+-- of TransID; a picker passing another kind (SO's, SM_clsOrderGet) gets every quote. iColor, on UserID's own quotes, is the state SO's
+-- list colours (SM_fnOrderColor) by the quote's approval and its expiry date ExpDate.
 CREATE PROCEDURE SM_spQuote_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
     SET @SM_sql = CONCAT('SELECT Q.* FROM (SELECT q.*, DATE_FORMAT(q.QuoteDate, ''%Y/%m'') AS PeriodID, ',
-        'IFNULL(c.ObjectName1, '''') AS ObjectName1, IFNULL(s.SNSigner, '''') AS SNSigner, SM_fnQuoteProgr(q.MRowID) AS ProgrSQ, 0 AS iColor, ',
+        'IFNULL(c.ObjectName1, '''') AS ObjectName1, IFNULL(s.SNSigner, '''') AS SNSigner, SM_fnQuoteProgr(q.MRowID) AS ProgrSQ, ',
+        'IF(q.CreatorID = ?, CASE WHEN q.iClosed <> 0 THEN 0 WHEN q.iApp < 3 THEN 2 WHEN DATE(q.ExpDate) > CURDATE() THEN 3 ',
+        'WHEN DATE(q.ExpDate) = CURDATE() THEN 4 WHEN DATE(q.ExpDate) < CURDATE() THEN 5 ELSE 0 END, 0) AS iColor, ',
         '(SELECT IFNULL(SUM(d.OrglAmt), 0) FROM SM_tblQuoteItem d WHERE d.MRowID = q.MRowID) AS OrglAmt, ',
         '(SELECT IFNULL(SUM(d.BaseAmt), 0) FROM SM_tblQuoteItem d WHERE d.MRowID = q.MRowID) AS BaseAmt ',
         'FROM SM_tblQuote q LEFT JOIN CL_tblObjectList c ON c.ObjectID = q.ObjectID ',
@@ -99,7 +102,7 @@ BEGIN
         IFNULL(`Where`, ''), ' ORDER BY Q.QuoteDate, Q.QuoteID');
     SET @SM_t = TransID;
     PREPARE SM_stmt FROM @SM_sql;
-    EXECUTE SM_stmt USING @SM_t, @SM_t;
+    EXECUTE SM_stmt USING UserID, @SM_t, @SM_t;
     DEALLOCATE PREPARE SM_stmt;
 END //
 
@@ -109,14 +112,16 @@ BEGIN
     SELECT q.* FROM SM_tblQuote q WHERE q.QuoteID = SQID;
 END //
 
--- The quote's lines (IsTemp: those staged under the session given as MRowID), with the item's name, stock units and decimals.
+-- The quote's lines (IsTemp: those staged under the session given as MRowID), with the item's name, stock units and decimals;
+-- iLocked 2 on a line that an order took (SQDRowID): the screen keeps its item and unit and refuses its delete.
 CREATE PROCEDURE SM_spQuoteItem_Load(IN UserID VARCHAR(20), IN MRowID VARCHAR(20), IN IsTemp BOOLEAN)
 BEGIN
     SELECT d.RowID, d.MRowID, d.DevDate, d.StoreID, d.ItemID, IFNULL(i.ItemName1, '') AS ItemName1, IFNULL(i.ItemName1, '') AS CellHint,
            IFNULL(i.iItem, 0) AS iItem, d.ColorID, d.SizeID, d.AbcID, d.UMID, IFNULL(i.UMID1, '') AS UMID1, IFNULL(i.UMID2, '') AS UMID2,
            IFNULL(i.UMID3, '') AS UMID3, IFNULL(i.Factor, 1) AS Factor, IFNULL(i.Factor1, 1) AS Factor1, IFNULL(i.Factor3, 1) AS Factor3,
            IFNULL(i.iDecUM, 0) AS iDecUM, IFNULL(i.iDecUM1, 0) AS iDecUM1, IFNULL(i.iDecUM2, 0) AS iDecUM2, IFNULL(i.iDecUM3, 0) AS iDecUM3,
-           '' AS FrameID, 0 AS iLocked, d.QtyUM, d.QtyUM1, d.QtyUM2, d.QtyUM3, d.UnitUM, d.OrglAmt, d.BaseAmt, d.PercentDis, d.OrglAmtDis,
+           '' AS FrameID, IF(EXISTS (SELECT 1 FROM SM_tblOrderItem o WHERE o.SQDRowID = d.RowID), 2, 0) AS iLocked,
+           d.QtyUM, d.QtyUM1, d.QtyUM2, d.QtyUM3, d.UnitUM, d.OrglAmt, d.BaseAmt, d.PercentDis, d.OrglAmtDis,
            d.BaseAmtDis, d.OrglAmtBefVat, d.BaseAmtBefVat, d.VatID, d.OrglAmtVat, d.BaseAmtVat,
            d.OrglAmtBefVat + d.OrglAmtVat AS OrglAmtAftVat, d.BaseAmtBefVat + d.BaseAmtVat AS BaseAmtAftVat,
            d.Margin1, d.Margin2, d.Remark1, d.Remark2, d.SignalID, d.Label, d.iRow
