@@ -608,6 +608,33 @@ Public Class SMTests
         Assert.Equal({False, False, False}, {"cmbBranchID", "slkObjectID", "cmbOrglID"}.Select(Function(c) Session.Find(Of Control)(screen, c).Enabled).ToArray())
     End Sub
 
+    ' T7SO-1 on Sửa: its line that a note delivered keeps its item and its delete is refused ("Dòng này bị khóa: Cấm xóa"); a line that
+    ' nothing took stays free and deletes.
+    <Fact>
+    Public Sub Order_DeliveredLineKeepsItsItemAndCantBeDeleted()
+        OrderSixDelivered()
+        Exec("INSERT INTO SM_tblOrderItem (RowID, MRowID, ItemID, UMID, QtyUM, UnitUM, iRow) VALUES ('T7SOL2', 'T7SO', '" & Item & "', 'CAI', 3, 100, 1)")
+        Exec("UPDATE SM_tblOrder SET OrderDate = CURDATE() WHERE MRowID = 'T7SO'")
+        Dim screen = Session.Open("SO")
+        Pick(screen, "OrderID", "T7SO-1")
+        Session.Press(screen, "btnEdit")
+        Dim lines = Session.Find(Of GridView)(screen, "dgbItem")
+        ' The editor opens on a cell when no ShowingEditor handler cancels it, as the grid asks on a click.
+        Dim opens = GetType(DevExpress.XtraGrid.Views.Base.ColumnView).GetMethod("RaiseShowingEditor", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+        Dim editable = Enumerable.Range(0, 2).Select(Function(r)
+                                                         lines.FocusedRowHandle = r : lines.FocusedColumn = lines.Columns("ItemID")
+                                                         Return CBool(opens.Invoke(lines, Nothing))
+                                                     End Function).ToArray()
+        Assert.Equal({False, True}, editable)
+        For Each r In {1, 0}
+            Dim hit As New DevExpress.XtraGrid.Views.Grid.ViewInfo.GridHitInfo With {.HitTest = DevExpress.XtraGrid.Views.Grid.ViewInfo.GridHitTest.RowCell, .RowHandle = r}
+            Dim e As New PopupMenuShowingEventArgs(GridMenuType.Row, New DevExpress.XtraGrid.Menu.GridViewMenu(lines), hit, Point.Empty)
+            CType(lines, Welvotro.Libs.JS_GridBand).MenuShowing(e)
+            e.Menu.Items.Cast(Of DevExpress.Utils.Menu.DXMenuItem).Single(Function(m) "mnuDel1".Equals(m.Tag)).OnClick()
+        Next
+        Assert.Equal({"T7SOL Dòng này bị khóa: Cấm xóa"}, Enumerable.Range(0, lines.RowCount).Select(Function(r) lines.GetDataRow(r)).Where(Function(d) d IsNot Nothing).Select(Function(d) d("RowID") & " " & d.RowError).ToArray())
+    End Sub
+
     ' A staged price under the range's lowest or over its highest is listed; one inside it is not, nor one of another currency's range.
     <Fact>
     Public Sub PriceRange_ListsTheStagedPricesOutsideTheRange()

@@ -5,8 +5,8 @@ Imports DevExpress.XtraGrid.Views.BandedGrid
 
 ''' <summary>
 ''' The banded twin of JS_GridView: the same grid and menu ids, check-box selection, row numbers,
-''' Enter moving to the next cell, Ctrl+D copying the cell above, and the grid menu from
-''' AP_spGridMenu_Get whose items raise MenuClick.
+''' Enter moving to the next cell, Ctrl+D copying the cell above, the grid menu from
+''' AP_spGridMenu_Get whose items raise MenuClick, and the row delete that DeliLocked guards.
 ''' </summary>
 <ToolboxItem(False)>
 Public Class JS_GridBand
@@ -165,6 +165,22 @@ Public Class JS_GridBand
             Next
         End If
         RaiseEvent PopupMenuShowed(e)
+        Dim del As New JS_DXMenuItem With {.RowIndex = e.HitInfo.RowHandle, .Tag = "mnuDel1",
+            .Caption = If(JS_Common.JS_LangID.Equals("EG"), "Delete focused row", "Xóa 1 dòng đang đứng"),
+            .Visible = Not OptionsBehavior.ReadOnly AndAlso OptionsBehavior.Editable AndAlso OptionsBehavior.AllowDeleteRows = DevExpress.Utils.DefaultBoolean.True AndAlso
+                       GetSelectedCells.Count <= 1 AndAlso GetSelectedRows.Count <= 1}
+        AddHandler del.Click, AddressOf RowDelete
+        e.Menu.Items.Add(del)
+    End Sub
+    ''' <summary>Deletes the menu's row, as JS_GridView's mnuDel1: a row whose iLocked is above DeliLocked gets a row error and stays.</summary>
+    Private Sub RowDelete(sender As Object, e As EventArgs)
+        If sender.RowIndex < 0 Then Return
+        Dim r As DataRow = GetDataRow(sender.RowIndex)
+        If r IsNot Nothing AndAlso r.Table.Columns.Contains("iLocked") AndAlso r("iLocked") > DeliLocked Then
+            r.RowError = If(JS_Common.JS_LangID.Equals("EG"), "This row was locked: Deny delete", "Dòng này bị khóa: Cấm xóa")
+            Return
+        End If
+        DeleteRow(sender.RowIndex)
     End Sub
 End Class
 
