@@ -500,7 +500,7 @@ Public Class SMTests
     ' An order T7SO-1 of 10 of the item, 6 of which a saved note delivers.
     Private Shared Sub OrderSixDelivered()
         Clear()
-        Exec("DELETE FROM SM_tblOrderItem WHERE RowID = 'T7SOL'")
+        Exec("DELETE FROM SM_tblOrderItem WHERE RowID = 'T7SOL' OR MRowID = 'T7SO'")
         Exec("DELETE FROM SM_tblOrder WHERE MRowID = 'T7SO'")
         Exec("INSERT INTO SM_tblOrder (MRowID, OrderID, ObjectID, BranchID) VALUES ('T7SO', 'T7SO-1', '" & Customer & "', '" & JS_BranchID & "')")
         Exec("INSERT INTO SM_tblOrderItem (RowID, MRowID, ItemID, UMID, QtyUM, UnitUM) VALUES ('T7SOL', 'T7SO', '" & Item & "', 'CAI', 10, 100)")
