@@ -84,6 +84,60 @@ Public Class LibsTests
         Assert.Equal(0, users.ListData.Rows.Count)
     End Sub
 
+    ' The action bar reads the document under the cursor (AP_spActionBarGet): a user without IsRL can't edit an approved SO, even
+    ' their own; nobody deletes an IS whose line an IE carried out.
+    <Fact>
+    Public Sub ActionBar_RefusesEditingAnApprovedOrderAndDeletingATakenRequisition()
+        Session.UserAdd("TLIBS4", "p", False)
+        Dim rights As New Welvotro.AD.AD_clsMenuAllow With {.UserID = "TLIBS4", .ModuleID = "SM"}
+        rights.DataLoad()
+        For Each row In rights.DataList.Select("BranchID='" & JS_BranchID & "' AND MenuID='SO'")
+            row("IsRun") = True : row("IsAdd") = True : row("IsEdit") = True : row("IsDel") = True : row("IsRL") = False
+        Next
+        Assert.True(rights.DataSave())
+        Exec("DELETE FROM SM_tblOrder WHERE MRowID = 'TLSO'")
+        Exec("INSERT INTO SM_tblOrder (MRowID, OrderID, OrderDate, BranchID, TransID, iApp, CreatorID) VALUES ('TLSO', 'TLSO-1', CURDATE(), '" & JS_BranchID & "', 'SO', 3, 'TLIBS4')")
+        Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1, UMID1, Factor1, iItem) VALUES ('TLI', 'Hàng thử', 'KG', 1, 1)")
+        Dim rs As New Welvotro.IM.IM_clsRequire With {.Trans = New JS_clsTrans With {.TransID = "IS"}, .iSave = 2, .SessionID = JS_Funs.JS_NewID}
+        rs.ListLoad(" WHERE (1=0)")
+        rs.ListAdd()
+        rs.ItemLoad(True)
+        Dim line = rs.ItemNew()
+        line("ItemID") = "TLI" : line("QtyUM1") = 5D
+        Assert.True(rs.ItemSave() AndAlso rs.ListSave())
+        rs.ItemLoad(False)
+        Exec("INSERT INTO IM_tblEntryItem (RowID, MRowID, IRSRowID, ItemID, QtyUM1) VALUES ('" & JS_Funs.JS_NewID & "', 'TLIE', '" & CStr(rs.ItemData.Rows(0)("RowID")) & "', 'TLI', 2)")
+        Dim screen = Session.Open("IS")
+        Focus(screen, "MRowID", CStr(rs.ListPosition()("MRowID")))
+        Session.Press(screen, "btnDel")
+        Assert.Equal("Chứng từ này đã được thừa hưởng. Anh/Chị không thể XÓA được.", Session.Find(Of Control)(screen, "lblMsg").Text)
+        Try
+            Assert.True(Welvotro.frmLogin.LogIn("TLIBS4", "p"))
+            screen = Session.Open("SO")
+            Focus(screen, "OrderID", "TLSO-1")
+            Session.Press(screen, "btnEdit")
+            Assert.Equal("Chứng từ Đã (đang) DUYỆT. Anh/Chị không thể SỬA được", Session.Find(Of Control)(screen, "lblMsg").Text)
+            Assert.Equal(1, CType(screen, JS_Form).iStatus)
+        Finally
+            Welvotro.frmLogin.LogIn("ADMIN", "admin123")
+        End Try
+    End Sub
+
+    Private Shared Sub Focus(screen As Form, field As String, value As String)
+        Dim list = Session.Find(Of GridView)(screen, "dgvList")
+        list.FocusedRowHandle = RowOf(list, field, value)
+        Application.DoEvents()
+    End Sub
+
+    Private Shared Sub Exec(sql As String)
+        With JS_SVR
+            .SqlCmdType = CommandType.Text
+            .SqlText = sql
+            .SqlParaClear()
+            .ExecNonTrans()
+        End With
+    End Sub
+
     <Fact>
     Public Sub GridLayout_ColumnShownOrHiddenInTheColumnSettingsIsSoNextSession()
         Dim screen = Session.Open("CLQ")
