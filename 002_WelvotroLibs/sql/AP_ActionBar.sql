@@ -1,7 +1,7 @@
 -- The header of the document an action bar edits (JS_EntryInfo): found by MRowID in TransID's table of AP_tblEntryMap (its date
 -- under DateName), else in the tables of the TransID's module that carry MRowID, BranchID, DocumentDate and CreatorID.
 -- Inherited: 0 untaken, 1 taken in part, 2 taken whole, by the map's ProgrFn (percent); with none, 1 where a later document
--- keeps a link to it (an IS/IR's lines carried out, a PI's invoice).
+-- keeps a link to it (a PI's invoice).
 
 DELIMITER //
 
@@ -46,8 +46,7 @@ BEGIN
         SET @AP_sql = CONCAT('SELECT IFNULL(`', mFn, '`(?), 0) INTO @AP_p');
         PREPARE AP_stmt FROM @AP_sql; EXECUTE AP_stmt USING @AP_MRowID; DEALLOCATE PREPARE AP_stmt;
         UPDATE AP_tmpActionBar a SET a.Inherited = CASE WHEN @AP_p <= 0 THEN 0 WHEN @AP_p < 100 THEN 1 ELSE 2 END;
-    ELSEIF EXISTS (SELECT 1 FROM IM_tblRequireItem r WHERE r.MRowID = MRowID AND IM_fnQtyRS(r.RowID) > 0)
-        OR EXISTS (SELECT 1 FROM PM_tblReceive r WHERE r.MRowID = MRowID AND r.PVMRowID <> '') THEN
+    ELSEIF EXISTS (SELECT 1 FROM PM_tblReceive r WHERE r.MRowID = MRowID AND r.PVMRowID <> '') THEN
         UPDATE AP_tmpActionBar a SET a.Inherited = GREATEST(a.Inherited, 1);
     END IF;
     SELECT a.BranchID, a.DocumentDate, a.CreatorID,
