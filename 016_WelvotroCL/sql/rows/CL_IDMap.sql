@@ -21,4 +21,4 @@ INSERT INTO CL_tblIDMap (CLID, TblName, KeyName, NameCol) VALUES
 ('CLHR', 'CL_tblReligionList', 'ReligionID', 'ReligionName1'), ('CLHE', 'CL_tblEthnicList', 'EthnicID', 'EthnicName1'),
 ('CLHJ', 'CL_tblJobTitle', 'JobTitleID', 'JobTitleName1'), ('CLHQ', 'CL_tblQuitList', 'QuitID', 'QuitName1'),
 ('CLHA', 'CL_tblAcademic', 'AcademicID', 'AcademicName1'), ('CLHH', 'CL_tblHospitalList', 'HospitalID', 'HospitalName'),
-('CLW1', 'CL_tblAuto', 'AutoID', 'AutoName1'), ('CLIPR', 'CL_tblItemProV', 'ValueID', 'ValueName1');
+('CLW1', 'CL_tblAuto', 'AutoID', 'AutoName1'), ('CLIPR', 'CL_tblItemProV', 'ValueID', 'ValueName1'), ('CLPS', 'CL_tblPMscrap', 'ScrapID', 'ScrapName1');
