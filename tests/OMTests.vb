@@ -809,19 +809,30 @@ Public Class OMTests
     End Sub
 
     ' OO's picker of outsourcing requirements (OR): the vendor's approved requirement of 30 of the product at the order's stage is
-    ' listed, its line picked, and the order takes it.
+    ' listed, its line picked, and the order takes it with the product's unit and VAT, so it saves with its norm's materials.
     <Fact>
-    Public Sub Order_RequirementPickerTakesTheRequirementsLine()
+    Public Sub Order_RequirementPickerTakesTheRequirementsLineAndTheOrderSaves()
         Clear()
-        Exec("UPDATE CL_tblItemList SET StageID = 'T8OS' WHERE ItemID = '" & Item & "'")
+        Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1, UMID, UMID1, Factor, Factor1, iItem, StoreID) VALUES ('T8OM', 'Vải thử', 'MET', 'MET', 1, 1, 2, 'T8OK')")
+        Exec("INSERT IGNORE INTO CL_tblStoreList (StoreID, StoreName1, iStore) VALUES ('T8OG', 'Kho nhà gia công thử', 2)")
+        Exec("INSERT IGNORE INTO CL_tblVatList (VatID, VatName1, VatPer) VALUES ('T8V10', 'Thuế 10% thử', 10)")
+        Exec("UPDATE CL_tblItemList SET StageID = 'T8OS', VatID1 = 'T8V10' WHERE ItemID = '" & Item & "'")
+        Exec("DELETE FROM MM_tblNormM WHERE MRowID = 'T8ON'")
+        Exec("DELETE FROM MM_tblNorm WHERE FItemID = '" & Item & "'")
+        Exec("INSERT INTO MM_tblNorm (MRowID, FItemID, iApp) VALUES ('T8ON', '" & Item & "', 3)")
+        Exec("INSERT INTO MM_tblNormM (RowID, MRowID, MItemID, LossPer, QtyUM1, iRow) VALUES ('T8ON1', 'T8ON', 'T8OM', 0, 2, 1)")
         Exec("DELETE FROM MM_tblRequireItem WHERE MRowID = 'T8OR9'")
         Exec("DELETE FROM MM_tblRequire WHERE MRowID = 'T8OR9'")
         Exec("INSERT INTO MM_tblRequire (MRowID, RequireID, RequireDate, Memo1, StageID, ObjectID, BranchID, TransID, iApp, iClosed) VALUES ('T8OR9', 'T8OR-9', CURDATE(), 'Thử', 'T8OS', '" & Vendor & "', '" & JS_BranchID & "', 'OR', 3, 0)")
-        Exec("INSERT INTO MM_tblRequireItem (RowID, MRowID, FItemID, QtyUM1, StoreID) VALUES ('T8OR9I', 'T8OR9', '" & Item & "', 30, 'T8OK')")
+        Exec("INSERT INTO MM_tblRequireItem (RowID, MRowID, FItemID, QtyUM1, StoreID, DateTime2) VALUES ('T8OR9I', 'T8OR9', '" & Item & "', 30, 'T8OK', CURDATE())")
+        JS_dtItem = Nothing : JS_dtVat = Nothing
         Dim screen = Session.Open("OO")
         Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "txtOrderID", "T8OO-3")
         Session.Enter(screen, "slkObjectID", Vendor)
+        Session.Enter(screen, "txtMemo1", "Gia công thử")
         Session.Enter(screen, "cmbStageID", "T8OS")
+        Session.Enter(screen, "cmbStoreID", "T8OG")
         Dim picker = Session.Find(Of DevExpress.XtraEditors.ButtonEdit)(screen, "txtMRID")
         OnDialog(Of Welvotro.MM.MM_frmOrderGMR)(Sub(f)
                                                     Session.Find(Of GridView)(f, "dgvList").SelectRow(0)
@@ -831,6 +842,10 @@ Public Class OMTests
                                                 End Sub, Sub() picker.PerformClick(picker.Properties.Buttons(0)))
         Dim lines = Session.Find(Of GridView)(screen, "dgbItemF")
         Assert.Equal("T8OR-9 " & Item & " 30", picker.Text & " " & lines.GetRowCellValue(0, "FItemID") & " " & CDec(lines.GetRowCellValue(0, "QtyUM1")).ToString("0.##"))
+        Invoke(Session.Find(Of Control)(screen, "btnCalcM2"), "OnClick", EventArgs.Empty)
+        Save(screen)
+        Exec("UPDATE CL_tblItemList SET VatID1 = '' WHERE ItemID = '" & Item & "'")
+        Assert.Equal({"T8OR9 CAI T8V10 30 T8OM 60"}, Rows("SELECT CONCAT(f.MRMRowID, ' ', f.UMID, ' ', f.VatID, ' ', ROUND(f.QtyUM1), ' ', m.MItemID, ' ', ROUND(m.QtyUM1)) FROM MM_tblOrder o JOIN MM_tblOrderF f ON f.MRowID = o.MRowID JOIN MM_tblOrderM m ON m.MRowID = o.MRowID WHERE o.OrderID = 'T8OO-3'"))
     End Sub
 
     ' OO's product line, its row menu's catalogue (CLI): the item list opens for the line's item.

@@ -132,9 +132,10 @@ BEGIN
     ELSE
         DELETE t FROM MM_tmpOrderF t WHERE t.SessionID = SessionID;
         INSERT INTO MM_tmpOrderF (SessionID, RowID, MRowID, SOMRowID, MPMRowID, MRMRowID, SODRowID, StoreID, FItemID, FColorID, FSizeID, QtyUM1,
-               QtyUM2, DateTime2, VerID, ViewF3ID, iRow)
+               QtyUM2, UMID, VatID, DateTime2, VerID, ViewF3ID, iRow)
         SELECT SessionID, LEFT(REPLACE(UUID(), '-', ''), 20), '', g.SOMRowID, g.MPMRowID, g.MRMRowID, g.SODRowID, IFNULL(c.StoreID, ''),
-               g.FItemID, g.FColorID, g.FSizeID, g.QtyUM1, CAST(g.QtyUM1 * IFNULL(NULLIF(c.Factor1, 0), 1) AS DECIMAL(18,4)), g.DevDate,
+               g.FItemID, g.FColorID, g.FSizeID, g.QtyUM1, CAST(g.QtyUM1 * IFNULL(NULLIF(c.Factor1, 0), 1) AS DECIMAL(18,4)),
+               IFNULL(c.UMID1, ''), IFNULL(c.VatID1, ''), g.DevDate,
                IFNULL(NULLIF(z.dRowID, ''), g.VerID), g.ViewI3ID, ROW_NUMBER() OVER (ORDER BY g.MRID, g.FItemID, g.FColorID, g.FSizeID)
           FROM MM_tmpGetMR g LEFT JOIN CL_tblItemList c ON c.ItemID = g.FItemID
           LEFT JOIN (SELECT z.MRMRowID, z.ViewI3ID, MAX(z.dRowID) AS dRowID FROM CZ_tblItemList z WHERE z.SessionID = SessionID
