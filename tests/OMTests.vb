@@ -867,4 +867,37 @@ Public Class OMTests
             JS_dtObject = Nothing
         End Try
     End Sub
+
+    ' OE from the vendor's order T8OO-7 typed in its box: the line takes what the order's material still lacks, 30 m, its third unit
+    ' worked out (2 rolls a metre: 60), and the document saves with it.
+    <Fact>
+    Public Sub Material_FromAnOrderTakesItsLinesWithTheirQuantities()
+        Clear()
+        Exec("INSERT IGNORE INTO CL_tblItemIEMode (IEModeID, IEModeName1, iIEMode, TransID) VALUES ('T8OE', 'Gia công thử', 2, 'OE')")
+        Exec("INSERT IGNORE INTO CL_tblStoreList (StoreID, StoreName1, iStore) VALUES ('T8OG', 'Kho nhà gia công thử', 2)")
+        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('T8K1', 'Kho thử', 0)")
+        Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1, UMID, UMID1, UMID3, Factor, Factor1, Factor3, iItem, StoreID, IvmAcctID) VALUES ('T8OQ', 'Chỉ thử', 'MET', 'MET', 'CUON', 1, 1, 2, 2, 'T8OK', 'T8K1')")
+        For Each t In {"IM_tblMoveItem", "IM_tblEntryItem"}
+            Exec("DELETE FROM " & t & " WHERE ItemID = 'T8OQ'")
+        Next
+        Exec("DELETE FROM GA_tblEntry WHERE DocumentID = 'T8OE-7'")
+        Exec("INSERT INTO MM_tblOrder (MRowID, OrderID, OrderDate, ObjectID, BranchID, TransID, StageID) VALUES ('T8OO7', 'T8OO-7', CURDATE(), '" & Vendor & "', '" & JS_BranchID & "', 'OO', 'T8OS')")
+        Exec("REPLACE INTO MM_tblOrderM (RowID, MRowID, MItemID, QtyUM1) VALUES ('T8OO7M', 'T8OO7', 'T8OQ', 30)")
+        Exec("REPLACE INTO IM_tblEntryItem (RowID, MRowID, ItemID, StoreID, QtyUM1, IsInput) VALUES ('T8OS7', 'T8OS7', 'T8OQ', 'T8OK', 100, 1)")
+        JS_dtAcct = Nothing
+        Dim screen = Session.Open("OE")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "txtDocumentID", "T8OE-7")
+        Session.Enter(screen, "slkObjectID", Vendor)
+        Session.Enter(screen, "cmbIEModeID", "T8OE")
+        Session.Enter(screen, "cmbStageID", "T8OS")
+        Session.Enter(screen, "txtMemo1", "Gia công thử")
+        Session.Enter(screen, "txtMOID", "T8OO-7")
+        Invoke(Session.Find(Of Control)(screen, "btnMOID"), "OnClick", EventArgs.Empty)
+        Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
+        Assert.Equal("T8OQ 30 60", lines.GetRowCellValue(0, "ItemID") & " " & CDec(lines.GetRowCellValue(0, "QtyUM1")).ToString("0.##") & " " & CDec(lines.GetRowCellValue(0, "QtyUM3")).ToString("0.##"))
+        lines.SetRowCellValue(0, "StoreID2", "T8OG")
+        Save(screen)
+        Assert.Equal({"T8OE-7 T8OO7 30 60"}, Rows("SELECT CONCAT(e.DocumentID, ' ', i.MOMRowID, ' ', ROUND(i.QtyUM1), ' ', ROUND(i.QtyUM3)) FROM IM_tblMoveItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID WHERE i.ItemID = 'T8OQ'"))
+    End Sub
 End Class

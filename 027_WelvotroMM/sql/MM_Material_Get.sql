@@ -27,7 +27,8 @@ BEGIN
          WHERE g.QtyUM1 > 0
            AND (IsLoad = 2 OR g.MOID = SessionID OR EXISTS (SELECT 1 FROM CZ_tblItemList z WHERE z.SessionID = SessionID AND z.MOMRowID = g.MOMRowID
                                                  AND z.ViewI3ID = g.ViewM3ID AND z.ViewW3ID IN ('', g.ViewF3ID)));
-        CALL IM_spMoveItem_Out('FROM MM_ttGetM q WHERE q.SessionID = ?', SessionID, ', q.ViewF3ID AS ViewW3ID');
+        CALL IM_spMoveItem_Out('FROM MM_ttGetM q WHERE q.SessionID = ?', SessionID,
+             ', q.ViewF3ID AS ViewW3ID, IFNULL((SELECT o.OrderID FROM MM_tblOrder o WHERE o.MRowID = q.MOMRowID), '''') AS MOID, '''' AS RSID');
         DROP TEMPORARY TABLE IF EXISTS MM_ttGetM;
     END IF;
     DROP TEMPORARY TABLE IF EXISTS MM_tmpGetM;

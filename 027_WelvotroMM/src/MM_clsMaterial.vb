@@ -607,9 +607,9 @@ Public Class MM_clsMaterial
             ItemBind.DataSource = ItemData
 
             JS_Data.JS_FixNull(ItemData)
+            ' The procedure's last line gives the order and request numbers (MOID, RSID: columns ItemData lacks); Nothing when there are no lines.
+            If tb.Rows.Count > 0 Then Return tb.Rows(tb.Rows.Count - 1)
         End With
-        ' The last line after the merge gives the order and request numbers; Nothing when there are no lines.
-        If ItemData.Rows.Count > 0 Then Return ItemData.Rows(ItemData.Rows.Count - 1)
         Return Nothing
     End Function
     Public Function ItemIS_Get() As DataRow
