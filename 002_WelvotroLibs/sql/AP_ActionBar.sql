@@ -1,5 +1,6 @@
 -- The header of the document an action bar edits (JS_EntryInfo): found by MRowID in TransID's table of AP_tblEntryMap (its date
--- under DateName), else in the tables of the TransID's module that carry MRowID, BranchID, DocumentDate and CreatorID.
+-- under DateName; a table without BranchID, MN's, answers none), else in the tables of the TransID's module that carry MRowID,
+-- BranchID, DocumentDate and CreatorID.
 -- Inherited: 0 untaken, 1 taken in part, 2 taken whole, by the map's ProgrFn (percent); with none, 1 where a later document
 -- keeps a link to it (a PI's invoice).
 
@@ -20,7 +21,7 @@ BEGIN
            AND IF(mTbl IS NULL, c.TABLE_NAME LIKE CONCAT(LEFT(IFNULL(TransID, ''), 2), '\_tbl%'), c.TABLE_NAME = mTbl)
            AND c.COLUMN_NAME IN ('MRowID', 'BranchID', mDate, 'CreatorID', 'iApp', 'iClosed', 'Inherited')
          GROUP BY c.TABLE_NAME
-        HAVING SUM(c.COLUMN_NAME IN ('MRowID', 'BranchID', mDate, 'CreatorID')) = 4
+        HAVING SUM(c.COLUMN_NAME IN ('MRowID', mDate, 'CreatorID')) = 3 AND (mTbl IS NOT NULL OR SUM(c.COLUMN_NAME = 'BranchID') = 1)
          ORDER BY c.TABLE_NAME;
     DECLARE CONTINUE HANDLER FOR NOT FOUND SET done = 1;
     SELECT m.TblName, m.DateName, m.ProgrFn INTO mTbl, mDate, mFn FROM AP_tblEntryMap m WHERE m.TransID = TransID;
@@ -33,7 +34,7 @@ BEGIN
     find: LOOP
         FETCH cur INTO tName, tCols;
         IF done = 1 THEN LEAVE find; END IF;
-        SET @AP_sql = CONCAT('INSERT INTO AP_tmpActionBar SELECT d.BranchID, d.`', mDate, '`, d.CreatorID, ',
+        SET @AP_sql = CONCAT('INSERT INTO AP_tmpActionBar SELECT ', IF(FIND_IN_SET('BranchID', tCols) > 0, 'd.BranchID', 'NULL'), ', d.`', mDate, '`, d.CreatorID, ',
             IF(FIND_IN_SET('iApp', tCols) > 0, 'd.iApp', '1'), ', ', IF(FIND_IN_SET('iClosed', tCols) > 0, 'd.iClosed', '0'), ', ',
             IF(FIND_IN_SET('Inherited', tCols) > 0, 'd.Inherited', '0'), ' FROM `', tName, '` d WHERE d.MRowID = ? LIMIT 1');
         PREPARE AP_stmt FROM @AP_sql;

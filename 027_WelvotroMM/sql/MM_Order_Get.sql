@@ -10,9 +10,10 @@ CREATE PROCEDURE MM_spOrderF_GetOut(IN SessionID VARCHAR(20))
 BEGIN
     DELETE t FROM MM_tmpOrderF t WHERE t.SessionID = SessionID;
     INSERT INTO MM_tmpOrderF (SessionID, RowID, MRowID, SOMRowID, MPMRowID, SODRowID, StoreID, FItemID, FColorID, FSizeID, QtyUM1, QtyUM2,
-           DateTime2, VerID, ViewF3ID, iRow)
+           UMID, VatID, DateTime2, VerID, ViewF3ID, iRow)
     SELECT SessionID, LEFT(REPLACE(UUID(), '-', ''), 20), '', g.SOMRowID, g.MPMRowID, g.SODRowID, IFNULL(c.StoreID, ''), g.FItemID, g.FColorID,
-           g.FSizeID, IFNULL(z.QtyUM1, g.QtyUM1), CAST(IFNULL(z.QtyUM1, g.QtyUM1) * IFNULL(NULLIF(c.Factor1, 0), 1) AS DECIMAL(18,4)), g.DevDate,
+           g.FSizeID, IFNULL(z.QtyUM1, g.QtyUM1), CAST(IFNULL(z.QtyUM1, g.QtyUM1) * IFNULL(NULLIF(c.Factor1, 0), 1) AS DECIMAL(18,4)),
+           IFNULL(c.UMID1, ''), IFNULL(c.VatID1, ''), g.DevDate,
            IFNULL(NULLIF(z.AbcID, ''), g.VerID), g.ViewI3ID, ROW_NUMBER() OVER (ORDER BY g.DocID, g.FItemID, g.FColorID, g.FSizeID)
       FROM MM_tmpGetOF g LEFT JOIN CL_tblItemList c ON c.ItemID = g.FItemID
       LEFT JOIN (SELECT z.MPMRowID, z.SODRowID, z.ViewI3ID, MAX(z.AbcID) AS AbcID, NULLIF(SUM(z.QtyUM1), 0) AS QtyUM1 FROM CZ_tblItemList z
