@@ -768,7 +768,7 @@ Public Class OMTests
         Exec("DELETE FROM IM_tblRequireItem WHERE MRowID = 'T8RQ9'")
         Exec("DELETE FROM IM_tblRequire WHERE MRowID = 'T8RQ9'")
         Exec("INSERT INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, ObjectID, BranchID, TransID, iApp) VALUES ('T8RQ9', 'T8RQ-9', CURDATE(), '" & Vendor & "', '" & JS_BranchID & "', '" & trans & "', 3)")
-        Exec("INSERT INTO IM_tblRequire (MRowID, TransIV) VALUES ('T8RQ9', '" & code & "')")
+        Exec("INSERT INTO IM_tblRequire (MRowID, TransIV, DevDriver) VALUES ('T8RQ9', '" & code & "', 'Anh Tư')")
         Exec("INSERT INTO IM_tblRequireItem (RowID, MRowID, MOMRowID, ItemID, QtyUM1, StoreID) VALUES ('T8RQ9I', 'T8RQ9', 'T8OO1', '" & item & "', 10, 'T8OK')")
         Dim screen = Session.Open(code)
         Session.Press(screen, "btnAdd")
@@ -798,7 +798,8 @@ Public Class OMTests
                      CDec(lines.GetRowCellValue(0, "QtyUM1")).ToString("0.##"))
     End Sub
 
-    ' OE's picker of issue requisitions (IS) and OI's of receive requisitions (IR) for the vendor: the material's line is taken.
+    ' OE's picker of issue requisitions (IS) and OI's of receive requisitions (IR) for the vendor: the material's line is taken, with
+    ' the line's order and the requisition's driver.
     <Theory>
     <InlineData("OE", "IS", "txtISID")>
     <InlineData("OI", "IR", "txtIRID")>
@@ -806,6 +807,7 @@ Public Class OMTests
         Dim screen = If(code = "OE", Requisition(Of Welvotro.MM.MM_frmMaterialGIS)(code, trans, box, "T8OM"), Requisition(Of Welvotro.MM.MM_frmMaterialGIR)(code, trans, box, "T8OM"))
         Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
         Assert.Equal("T8OM 10", lines.GetRowCellValue(0, "ItemID") & " " & CDec(lines.GetRowCellValue(0, "QtyUM1")).ToString("0.##"))
+        Assert.Equal("T8OO-1 Anh Tư", Session.Find(Of Control)(screen, "txtMOID").Text & " " & Session.Find(Of Control)(screen, "txtDevDriver").Text)
     End Sub
 
     ' OO's picker of outsourcing requirements (OR): the vendor's approved requirement of 30 of the product at the order's stage is

@@ -37,7 +37,8 @@ BEGIN
                IF(g.StoreID = '', IFNULL(c.StoreID, ''), g.StoreID), IFNULL(c.IvmAcctID, ''), g.ViewF3ID, ROW_NUMBER() OVER (ORDER BY g.RSID, g.iRow)
           FROM MM_tmpGetRS g LEFT JOIN CL_tblItemList c ON c.ItemID = g.ItemID
          WHERE g.QtyUM1 > 0;
-        CALL IM_spMoveItem_Out('FROM MM_ttGetM q WHERE q.SessionID = ?', SessionID, ', (SELECT r.RSID FROM MM_tmpGetRS r WHERE r.IRSRowID = q.IRSRowID LIMIT 1) AS RSID');
+        CALL IM_spMoveItem_Out('FROM MM_ttGetM q WHERE q.SessionID = ?', SessionID, ', (SELECT r.RSID FROM MM_tmpGetRS r WHERE r.IRSRowID = q.IRSRowID LIMIT 1) AS RSID, '
+             '(SELECT r.MOID FROM MM_tmpGetRS r WHERE r.IRSRowID = q.IRSRowID LIMIT 1) AS MOID');
         DROP TEMPORARY TABLE IF EXISTS MM_ttGetM;
     END IF;
     DROP TEMPORARY TABLE IF EXISTS MM_tmpGetRS;

@@ -629,9 +629,9 @@ Public Class MM_clsMaterial
             ItemData.Merge(tb, True, MissingSchemaAction.Ignore)
             ItemBind.DataSource = ItemData
 
+            ' Returns the procedure's last line (its MOID and RSID: columns ItemData lacks), or Nothing when there are no lines.
+            If tb.Rows.Count > 0 Then MOID = tb.Rows(tb.Rows.Count - 1)
         End With
-        ' Returns the last line after the merge (its MOID and RSID), or Nothing when there are no lines.
-        If ItemData.Rows.Count > 0 Then MOID = ItemData.Rows(ItemData.Rows.Count - 1)
         JS_Data.JS_FixNull(ItemData)
         Return MOID
     End Function
@@ -652,9 +652,9 @@ Public Class MM_clsMaterial
             ItemData.Merge(tb, True, MissingSchemaAction.Ignore)
             ItemBind.DataSource = ItemData
 
+            If tb.Rows.Count > 0 Then MOID = tb.Rows(tb.Rows.Count - 1)
         End With
         JS_Data.JS_FixNull(ItemData)
-        If ItemData.Rows.Count > 0 Then MOID = ItemData.Rows(ItemData.Rows.Count - 1)
         Return MOID
     End Function
     Public Function ItemESS_Get() As DataRow
