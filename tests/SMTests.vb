@@ -400,15 +400,15 @@ Public Class SMTests
         Assert.Equal(Item & " 10", Cell(reopened, "dgvItem", "ItemID") & " " & Cell(reopened, "dgvItem", "QtyUM1"))
     End Sub
 
-    ' The invoice takes the lines of the sales note typed in, priced as on the note; saved, it comes back on reopen. Its VAT invoice
-    ' (InvVat) prints its number and its own line, at 0% VAT.
+    ' The invoice takes the lines of the sales note typed in, priced and discounted as on the note (10%: 40 off 400); saved, it comes
+    ' back on reopen. Its VAT invoice (InvVat) prints its number and its own line, at 0% VAT, for the note's 360.
     <Fact>
     Public Sub Invoice_SavesTheTypedNotesLinesAndPrintsThemOnItsVatInvoice()
         Clear()
         Stage("T7S11", Item, 4D, 100D)
         Dim note = SaveNote("T7S11", "")
         Exec("UPDATE GA_tblEntry SET DocumentID = 'T7SI-11' WHERE MRowID = '" & note & "'")
-        Exec("UPDATE SM_tblDeliveryItem SET VatID = 'T7V', OffAcctID = '632T7', SaleAcctID = '511T7', DisAcctID = '521T7' WHERE MRowID = '" & note & "'")
+        Exec("UPDATE SM_tblDeliveryItem SET VatID = 'T7V', OffAcctID = '632T7', SaleAcctID = '511T7', DisAcctID = '521T7', PercentDis = 10, OrglAmtDis = 40, BaseAmtDis = 40, OrglAmtBefVat = 360, BaseAmtBefVat = 360 WHERE MRowID = '" & note & "'")
         NoteAccounts()
         Dim screen = Session.Open("SV")
         Session.Press(screen, "btnAdd")
@@ -421,9 +421,9 @@ Public Class SMTests
         Save(screen)
         Dim reopened = Session.Open("SV")
         Pick(reopened, "Memo1", "T7 hóa đơn")
-        Assert.Equal(Item & " 4 400", Cell(reopened, "dgvItem", "ItemID") & " " & Cell(reopened, "dgvItem", "QtyUM") & " " & Cell(reopened, "dgvItem", "OrglAmt"))
+        Assert.Equal(Item & " 4 400 40 360", String.Join(" ", {"ItemID", "QtyUM", "OrglAmt", "OrglAmtDis", "OrglAmtAftVat"}.Select(Function(f) Cell(reopened, "dgvItem", f))))
         Print(reopened, "FRGAINV01")
-        Assert.Equal({"0000711 Hàng thử 400 0 400"}, Rows("SELECT CONCAT(InvNo, ' ', Remark1, ' ', ROUND(BaseAmtBefVat), ' ', ROUND(BaseAmtVat), ' ', ROUND(BaseAmtAftVat)) FROM `z" & JS_OutputName & "_GA_tmpInvoice1`"))
+        Assert.Equal({"0000711 Hàng thử 360 0 360"}, Rows("SELECT CONCAT(InvNo, ' ', Remark1, ' ', ROUND(BaseAmtBefVat), ' ', ROUND(BaseAmtVat), ' ', ROUND(BaseAmtAftVat)) FROM `z" & JS_OutputName & "_GA_tmpInvoice1`"))
     End Sub
 
     ' Prints the reopened document as the template picked in the screen's print dialog, which the timer answers.
@@ -554,18 +554,19 @@ Public Class SMTests
         Assert.Equal({"10"}, Rows(delivered))
     End Sub
 
-    ' SI's requisition picker brings in the customer's approved requisition T7IS-1 of 10 of the item: 15 is refused as more than the
-    ' requisition line holds, 10 saves.
+    ' SI's requisition picker brings in the customer's approved requisition T7IS-1 of 10 of the item, with its receiver and driver: 15
+    ' is refused as more than the requisition line holds, 10 saves.
     <Fact>
     Public Sub Delivery_PickingARequisitionSavesWhatItHoldsAndRefusesMore()
         Clear()
         Exec("DELETE FROM IM_tblRequireItem WHERE MRowID = 'T7IS'")
         Exec("DELETE FROM IM_tblRequire WHERE MRowID = 'T7IS'")
         Exec("INSERT INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, ObjectID, BranchID, TransID, iApp) VALUES ('T7IS', 'T7IS-1', CURDATE(), '" & Customer & "', '" & JS_BranchID & "', 'IS', 3)")
-        Exec("INSERT INTO IM_tblRequire (MRowID, TransIV) VALUES ('T7IS', 'SI')")
+        Exec("INSERT INTO IM_tblRequire (MRowID, TransIV, DevReceiver, DevDriver) VALUES ('T7IS', 'SI', 'T7 nhận', 'T7 lái')")
         Exec("INSERT INTO IM_tblRequireItem (RowID, MRowID, ItemID, QtyUM1) VALUES ('T7ISL', 'T7IS', '" & Item & "', 10)")
         Dim screen = NewNote("SI")
         PickFrom(Of Welvotro.SM.SM_frmDeliveryGIS)(screen, "txtISID", "DocumentID", "T7IS-1")
+        Assert.Equal("T7 nhận T7 lái", Session.Find(Of Control)(screen, "txtDevReceiver").Text & " " & Session.Find(Of Control)(screen, "txtDevDriver").Text)
         Session.Find(Of GridView)(screen, "dgvAcct").SetRowCellValue(0, "OffAcctID", "632T7")
         Session.Find(Of GridView)(screen, "dgvAcct").SetRowCellValue(0, "DisAcctID", "521T7")
         Dim delivered = "SELECT ROUND(IFNULL(SUM(d.QtyUM1), 0)) FROM SM_tblDeliveryItem d JOIN SM_tblDeliverySub b ON b.RowID = d.RowID WHERE b.IRSRowID = 'T7ISL'"
@@ -740,15 +741,16 @@ Public Class SMTests
         Pick(reopened, "Memo1", "T7 đơn hàng")
         Assert.Equal(Item & " 5 500", Cell(reopened, "dgbItem", "ItemID") & " " & Cell(reopened, "dgbItem", "QtyUM") & " " & Cell(reopened, "dgbItem", "OrglAmt"))
     End Sub
-    ' SO's quote picker lists the customer's approved quote; its line, ticked, comes into the order, which saves it linked to the quote.
-    <Fact>
-    Public Sub Order_PickingAQuoteTakesItsLine()
+    ' SO's quote picker lists the customer's approved quote; its line, ticked (or the quote's number typed), comes into the order,
+    ' which saves it linked to the quote.
+    <Theory, InlineData(False), InlineData(True)>
+    Public Sub Order_PickingAQuoteTakesItsLine(typed As Boolean)
         Dim screen = NewOrder()
         Exec("DELETE FROM SM_tblQuoteItem WHERE MRowID = 'T7SQ'")
         Exec("DELETE FROM SM_tblQuote WHERE MRowID = 'T7SQ'")
         Exec("INSERT INTO SM_tblQuote (MRowID, QuoteID, QuoteDate, ObjectID, StaffID, PaymentID, BranchID) VALUES ('T7SQ', 'T7SQ-1', CURDATE(), '" & Customer & "', '" & Staff & "', '" & Pay & "', '" & JS_BranchID & "')")
         Exec("INSERT INTO SM_tblQuoteItem (RowID, MRowID, DevDate, StoreID, ItemID, UMID, VatID, QtyUM, QtyUM1, UnitUM) VALUES ('T7SQL', 'T7SQ', CURDATE(), 'T7K', '" & Item & "', 'CAI', 'T7V', 12, 12, 50)")
-        PickFrom(Of Welvotro.SM.SM_frmOrderGSQ)(screen, "txtSQID", "QuoteID", "T7SQ-1")
+        If typed Then Take(screen, "txtSQID", "T7SQ-1") Else PickFrom(Of Welvotro.SM.SM_frmOrderGSQ)(screen, "txtSQID", "QuoteID", "T7SQ-1")
         Save(screen)
         Assert.Equal({"T7SQL 12 600"}, Rows("SELECT CONCAT(d.SQDRowID, ' ', ROUND(d.QtyUM), ' ', ROUND(d.OrglAmt)) FROM SM_tblOrderItem d JOIN SM_tblOrder o ON o.MRowID = d.MRowID WHERE o.Memo1 = 'T7 đơn hàng'"))
     End Sub

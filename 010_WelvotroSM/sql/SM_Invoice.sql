@@ -121,13 +121,13 @@ END //
 
 -- The delivery note lines an invoice may take, not yet on an invoice: IsLoad 0, every line of the notes picked under SessionID
 -- (CZ_tblSelectedList); IsLoad 1, the lines ticked under SessionID (CZ_tblItemList mRowID/dRowID), or those of the note whose number
--- the screen typed and passes as SessionID; priced and booked as on the note.
+-- the screen typed and passes as SessionID; priced, discounted and booked as on the note.
 CREATE PROCEDURE SM_spInvoiceItem_GSI(IN SessionID VARCHAR(20), IN iData TINYINT, IN IsLoad BOOLEAN)
 BEGIN
     SELECT d.RowID, d.MRowID AS SIMRowID, d.RowID AS SIDRowID, e.DocumentID AS SIID, e.DocumentDate AS SIDate, d.ItemID,
            IFNULL(c.ItemName1, '') AS ItemName1, IFNULL(c.ItemName1, '') AS CellHint, d.ColorID, d.SizeID, d.UMID, d.QtyUM, d.UnitUM,
-           d.OrglAmt, d.BaseAmt, 0 AS PercentDis, 0 AS OrglAmtDis, 0 AS BaseAmtDis, d.OrglAmt AS OrglAmtBefVat, d.BaseAmt AS BaseAmtBefVat,
-           d.VatID, d.OrglAmtVat, d.BaseAmtVat, d.OrglAmt + d.OrglAmtVat AS OrglAmtAftVat, d.BaseAmt + d.BaseAmtVat AS BaseAmtAftVat,
+           d.OrglAmt, d.BaseAmt, d.PercentDis, d.OrglAmtDis, d.BaseAmtDis, d.OrglAmtBefVat, d.BaseAmtBefVat,
+           d.VatID, d.OrglAmtVat, d.BaseAmtVat, d.OrglAmtBefVat + d.OrglAmtVat AS OrglAmtAftVat, d.BaseAmtBefVat + d.BaseAmtVat AS BaseAmtAftVat,
            d.OffAcctID, d.SaleAcctID, d.DisAcctID, d.ProjID,
            '' AS Remark1, '' AS Remark2, FALSE AS IsImp
       FROM SM_tblDeliveryItem d JOIN GA_tblEntry e ON e.MRowID = d.MRowID LEFT JOIN CL_tblItemList c ON c.ItemID = d.ItemID

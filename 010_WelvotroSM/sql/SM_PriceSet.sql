@@ -73,8 +73,8 @@ DELIMITER ;
 DELIMITER //
 
 -- The header a note takes from the document it is made from (SM_clsDelivery.ListInfo): the sales order SOID, or else the delivery
--- note SIID (a return's), with the customer, debt, staff, payment, currency and delivery fields. RSID (a reservation) is kept by no
--- screen here, so it gives nothing.
+-- note SIID (a return's) or the issue requisition RSID (a note's IS, which holds no staff, deliverer nor payment: NULL, the note keeps
+-- its own), with the customer, debt, staff, payment, currency and delivery fields.
 CREATE PROCEDURE SM_spDelivery_Info(IN SOID VARCHAR(50), IN RSID VARCHAR(50), IN SIID VARCHAR(50))
 BEGIN
     SELECT o.ObjectID, o.DebtObjID, o.StaffID, o.DeliverID, o.PaymentID, o.OrglID, o.OrglRate, '' AS DevTruckID, o.DevAddrID, o.DevRemark,
@@ -86,7 +86,12 @@ BEGIN
            IFNULL(v.DevTel, ''), s.IsNoneVat, s.IsVatCost, e.Memo1, e.Memo2
       FROM GA_tblEntry e JOIN SM_tblDelivery s ON s.MRowID = e.MRowID
       LEFT JOIN GA_tblEntryDev v ON v.MRowID = e.MRowID AND v.SessionID = ''
-     WHERE IFNULL(SOID, '') = '' AND IFNULL(SIID, '') <> '' AND e.DocumentID = SIID AND e.TransID = 'SI';
+     WHERE IFNULL(SOID, '') = '' AND IFNULL(SIID, '') <> '' AND e.DocumentID = SIID AND e.TransID = 'SI'
+    UNION ALL
+    SELECT e.ObjectID, e.ObjectID, NULL, NULL, NULL, e.OrglID, e.OrglRate, r.DevTruckID, r.DevAddrID, r.DevRemark, r.DevShipper,
+           r.DevReceiver, r.DevDriver, r.DevAddr, '', FALSE, FALSE, e.Memo1, e.Memo2
+      FROM GA_tblEntry e JOIN IM_tblRequire r ON r.MRowID = e.MRowID
+     WHERE IFNULL(SOID, '') = '' AND IFNULL(SIID, '') = '' AND IFNULL(RSID, '') <> '' AND e.DocumentID = RSID AND e.TransID = 'IS';
 END //
 
 DELIMITER ;
@@ -111,7 +116,7 @@ BEGIN
            0 AS OrglAmtDis, 0 AS BaseAmtDis, ROUND(o.UnitUM * q.QtyLeft, 2) AS OrglAmtBefVat, ROUND(o.UnitUM * q.QtyLeft * s.OrglRate, 0) AS BaseAmtBefVat,
            o.VatID, 0 AS OrglAmtVat, 0 AS BaseAmtVat, IF(o.StoreID = '', IFNULL(c.StoreID, ''), o.StoreID) AS StoreID, '' AS LocalID,
            IFNULL(c.IvmAcctID, '') AS IvmAcctID, IFNULL(c.OffAcctID, '') AS OffAcctID, IFNULL(c.SaleAcctID, '') AS SaleAcctID,
-           '' AS DisAcctID, '' AS ProjID, 0 AS CostUM1, 0 AS CostUM2, 0 AS CostAmt, '' AS SignalID, '' AS IdentityID, '' AS RdRowID,
+           '' AS DisAcctID, '' AS ProjID, 0 AS CostUM1, 0 AS CostUM2, 0 AS CostAmt, o.SignalID, '' AS IdentityID, '' AS RdRowID,
            o.Remark1, o.Remark2, o.Label, 0 AS iRow, '' AS RSID, '' AS SIID, 0 AS IsScale, 0 AS IsFixed, 0 AS IsGift,
            ROUND(o.UnitUM * q.QtyLeft, 2) AS OrglAmtAftVat, ROUND(o.UnitUM * q.QtyLeft * s.OrglRate, 0) AS BaseAmtAftVat
       FROM SM_tblOrderItem o JOIN SM_tblOrder s ON s.MRowID = o.MRowID LEFT JOIN CL_tblItemList c ON c.ItemID = o.ItemID
@@ -125,8 +130,9 @@ END //
 
 -- The delivery note lines a return may take (SM_frmReturn), with what is left to return of each (its quantity less the saved returns'
 -- lines that carry it) at the note's cost (its stock line's, which the costing run sets): IsLoad 0, every line of the notes picked
--- under SessionID; IsLoad 1, the lines ticked under SessionID. The return takes the first line's order, requisition and note numbers
--- (SOID, RSID, SIID) into its boxes and reads the lines' flags.
+-- under SessionID; IsLoad 1, the lines ticked under SessionID, or those left of the note whose number the screen typed and passes as
+-- SessionID. The return takes the first line's order, requisition and note numbers (SOID, RSID, SIID) into its boxes and reads the
+-- lines' flags.
 CREATE PROCEDURE SM_spDeliveryItem_GSI(IN SessionID VARCHAR(20), IN IsLoad BOOLEAN)
 BEGIN
     SELECT LEFT(REPLACE(UUID(), '-', ''), 20) AS RowID, '' AS MRowID, IFNULL(b.SOMRowID, '') AS SOMRowID, IFNULL(b.SODRowID, '') AS SODRowID,
@@ -137,9 +143,9 @@ BEGIN
            IFNULL(c.iDecUM2, 0) AS iDecUM2, IFNULL(c.iDecUM3, 0) AS iDecUM3, d.QtyUM AS SIQtyUM,
            q.QtyLeft AS QtyUM, IF(d.QtyUM = 0, 0, d.QtyUM1 * q.QtyLeft / d.QtyUM) AS QtyUM1, IF(d.QtyUM = 0, 0, d.QtyUM2 * q.QtyLeft / d.QtyUM) AS QtyUM2,
            IF(d.QtyUM = 0, 0, d.QtyUM3 * q.QtyLeft / d.QtyUM) AS QtyUM3, d.UnitUM, ROUND(d.UnitUM * q.QtyLeft, 2) AS OrglAmt,
-           ROUND(d.UnitUM * q.QtyLeft * e.OrglRate, 0) AS BaseAmt, 0 AS PercentDis, 0 AS OrglAmtDis, 0 AS BaseAmtDis,
+           ROUND(d.UnitUM * q.QtyLeft * e.OrglRate, 0) AS BaseAmt, d.PercentDis, 0 AS OrglAmtDis, 0 AS BaseAmtDis,
            ROUND(d.UnitUM * q.QtyLeft, 2) AS OrglAmtBefVat, ROUND(d.UnitUM * q.QtyLeft * e.OrglRate, 0) AS BaseAmtBefVat, d.VatID,
-           0 AS OrglAmtVat, 0 AS BaseAmtVat, d.StoreID, d.LocalID, d.IvmAcctID, d.OffAcctID, d.SaleAcctID, d.DisAcctID, d.ProjID, '' AS SignalID,
+           0 AS OrglAmtVat, 0 AS BaseAmtVat, d.StoreID, d.LocalID, d.IvmAcctID, d.OffAcctID, d.SaleAcctID, d.DisAcctID, d.ProjID, d.SignalID,
            IF(d.QtyUM1 = 0, d.CostUM1, IFNULL(k.CostAmt, d.CostAmt) / d.QtyUM1) AS CostUM1, d.CostUM2,
            IF(d.QtyUM = 0, 0, IFNULL(k.CostAmt, d.CostAmt) * q.QtyLeft / d.QtyUM) AS CostAmt, IFNULL(b.Remark1, '') AS Remark1, IFNULL(b.Remark2, '') AS Remark2, 0 AS iRow,
            IFNULL((SELECT so.OrderID FROM SM_tblOrder so WHERE so.MRowID = b.SOMRowID), '') AS SOID, '' AS RSID,
@@ -153,7 +159,8 @@ BEGIN
                                               WHERE rb.SIMRowID = x.MRowID AND rb.SODRowID = IFNULL(xb.SODRowID, '') AND r.ItemID = x.ItemID), 0) AS QtyLeft
               FROM SM_tblDeliveryItem x LEFT JOIN SM_tblDeliverySub xb ON xb.RowID = x.RowID) q ON q.RowID = d.RowID
      WHERE IF(IFNULL(IsLoad, 0),
-              EXISTS (SELECT 1 FROM CZ_tblItemList t WHERE t.SessionID = SessionID AND t.mRowID = d.MRowID AND t.dRowID = d.RowID),
+              EXISTS (SELECT 1 FROM CZ_tblItemList t WHERE t.SessionID = SessionID AND t.mRowID = d.MRowID AND t.dRowID = d.RowID)
+              OR (e.DocumentID = SessionID AND q.QtyLeft > 0),
               EXISTS (SELECT 1 FROM CZ_tblSelectedList l WHERE l.SessionID = SessionID AND l.MRowID = d.MRowID) AND q.QtyLeft > 0)
      ORDER BY e.DocumentDate, e.DocumentID, d.iRow;
 END //
@@ -193,7 +200,8 @@ DELIMITER ;
 DELIMITER //
 
 -- The quotation lines (GSQ) or order lines (GSO) an order may take (SM_frmOrderGSO): IsLoad 0, every line of the documents picked
--- under SessionID (CZ_tblSelectedList); IsLoad 1, the lines ticked under SessionID (CZ_tblItemList mRowID/dRowID) as new order lines.
+-- under SessionID (CZ_tblSelectedList); IsLoad 1, the lines ticked under SessionID (CZ_tblItemList mRowID/dRowID), or those of the
+-- document whose number the screen typed and passes as SessionID, as new order lines.
 CREATE PROCEDURE SM_spOrderItem_GSQ(IN SessionID VARCHAR(20), IN IsLoad BOOLEAN)
 BEGIN
     SELECT LEFT(REPLACE(UUID(), '-', ''), 20) AS RowID, '' AS MRowID, '' AS SOMRowID, d.MRowID AS SQMRowID, '' AS SODRowID,
@@ -207,7 +215,7 @@ BEGIN
            d.Margin1, d.Margin2, d.Remark1, d.Remark2, d.SignalID, FALSE AS IsReserve, d.Label, 0 AS iRow
       FROM SM_tblQuoteItem d JOIN SM_tblQuote q ON q.MRowID = d.MRowID LEFT JOIN CL_tblItemList c ON c.ItemID = d.ItemID
      WHERE IF(IFNULL(IsLoad, 0),
-              EXISTS (SELECT 1 FROM CZ_tblItemList t WHERE t.SessionID = SessionID AND t.mRowID = d.MRowID AND t.dRowID = d.RowID),
+              EXISTS (SELECT 1 FROM CZ_tblItemList t WHERE t.SessionID = SessionID AND t.mRowID = d.MRowID AND t.dRowID = d.RowID) OR q.QuoteID = SessionID,
               EXISTS (SELECT 1 FROM CZ_tblSelectedList l WHERE l.SessionID = SessionID AND l.MRowID = d.MRowID))
      ORDER BY q.QuoteDate, q.QuoteID, d.iRow;
 END //
@@ -225,7 +233,7 @@ BEGIN
            d.Margin1, d.Margin2, d.Remark1, d.Remark2, d.SignalID, d.IsReserve <> 0 AS IsReserve, d.Label, 0 AS iRow
       FROM SM_tblOrderItem d JOIN SM_tblOrder o ON o.MRowID = d.MRowID LEFT JOIN CL_tblItemList c ON c.ItemID = d.ItemID
      WHERE IF(IFNULL(IsLoad, 0),
-              EXISTS (SELECT 1 FROM CZ_tblItemList t WHERE t.SessionID = SessionID AND t.mRowID = d.MRowID AND t.dRowID = d.RowID),
+              EXISTS (SELECT 1 FROM CZ_tblItemList t WHERE t.SessionID = SessionID AND t.mRowID = d.MRowID AND t.dRowID = d.RowID) OR o.OrderID = SessionID,
               EXISTS (SELECT 1 FROM CZ_tblSelectedList l WHERE l.SessionID = SessionID AND l.MRowID = d.MRowID))
      ORDER BY o.OrderDate, o.OrderID, d.iRow;
 END //

@@ -246,9 +246,10 @@ Public Class SM_clsDelivery
         With dr
             !ObjectID = dr2!ObjectID
             !DebtObjID = dr2!DebtObjID
-            !StaffID = dr2!StaffID
-            !DeliverID = dr2!DeliverID
-            !PaymentID = dr2!PaymentID
+            ' Staff, deliverer and payment stay as they are where the source holds none (NULL: an IS).
+            If Not IsDBNull(dr2!StaffID) Then !StaffID = dr2!StaffID
+            If Not IsDBNull(dr2!DeliverID) Then !DeliverID = dr2!DeliverID
+            If Not IsDBNull(dr2!PaymentID) Then !PaymentID = dr2!PaymentID
             !OrglID = dr2!OrglID
             !OrglRate = dr2!OrglRate
 
