@@ -343,6 +343,20 @@ Public Class MMTests
         Assert.Equal({Material & "|T38O-8|4.0000"}, move.ItemData.Rows.Cast(Of DataRow).Select(Function(r) r("MItemID") & "|" & r("MOID1") & "|" & CDec(r("QtyUM1")).ToString("0.0000")))
     End Sub
 
+    ' An issue by products (ME's materials picked in MM_frmMaterialCMO): the last line names the order it serves (MOID), which CM_Load
+    ' puts in the order box before it works out the header and the quantities.
+    <Fact>
+    Public Sub MaterialIssue_ByProductsNamesTheOrder()
+        Items()
+        Exec("REPLACE INTO MM_tblOrder (MRowID, OrderID, OrderDate, TransID) VALUES ('T38O7', 'T38O-7', CURDATE(), 'MO')")
+        Exec("DELETE FROM CZ_tblItemList WHERE SessionID = 'T38S7'")
+        Exec("INSERT INTO CZ_tblItemList (SessionID, MOMRowID, ViewF3ID, ViewI3ID, QtyUM1) VALUES ('T38S7', 'T38O7', '" & Product & "||', '" & Material & "||', 3)")
+        Dim issue As New MM.MM_clsMaterial With {.Trans = New JS_clsTrans With {.TransID = "ME"}, .SessionID = "T38S7"}
+        issue.ListLoad(" WHERE 1 = 0")
+        issue.ItemLoad(False)
+        Assert.Equal("T38O-7", issue.ItemCM_Get()("MOID"))
+    End Sub
+
     ' An order takes from a plan what the plan's line still lacks in orders: 50 planned, 20 ordered by another order, 30 left.
     <Fact>
     Public Sub Order_TakesWhatThePlanStillLacksInOrders()

@@ -43,7 +43,8 @@ BEGIN
            IFNULL(c.IvmAcctID, ''), z.ViewF3ID, ROW_NUMBER() OVER (ORDER BY z.MOMRowID, z.ViewF3ID, z.ViewI3ID)
       FROM CZ_tblItemList z LEFT JOIN CL_tblItemList c ON c.ItemID = SUBSTRING_INDEX(z.ViewI3ID, '|', 1)
      WHERE z.SessionID = SessionID AND z.ViewI3ID <> '';
-    CALL IM_spMoveItem_Out('FROM MM_ttGetM q WHERE q.SessionID = ?', SessionID, '');
+    CALL IM_spMoveItem_Out('FROM MM_ttGetM q WHERE q.SessionID = ?', SessionID,
+         ', IFNULL((SELECT o.OrderID FROM MM_tblOrder o WHERE o.MRowID = q.MOMRowID), '''') AS MOID, '''' AS RSID');
     DROP TEMPORARY TABLE IF EXISTS MM_ttGetM;
 END //
 

@@ -583,10 +583,10 @@ Public Class MM_clsMaterial
             ItemData.Merge(tb, True, MissingSchemaAction.Ignore)
             ItemBind.DataSource = ItemData
 
+            JS_Data.JS_FixNull(ItemData)
+            ' The procedure's last line gives the order and request numbers (columns ItemData lacks); Nothing when there are no lines.
+            If tb.Rows.Count > 0 Then Return tb.Rows(tb.Rows.Count - 1)
         End With
-        JS_Data.JS_FixNull(ItemData)
-        ' The last line after the merge gives the order and request numbers; Nothing when there are no lines.
-        If ItemData.Rows.Count > 0 Then Return ItemData.Rows(ItemData.Rows.Count - 1)
         Return Nothing
     End Function
 
@@ -676,9 +676,9 @@ Public Class MM_clsMaterial
             Dim tb As DataTable = .ReturnDataTable
             ItemData.Merge(tb, True, MissingSchemaAction.Ignore)
             ItemBind.DataSource = ItemData
+            JS_Data.JS_FixNull(ItemData)
+            If tb.Rows.Count > 0 Then Return tb.Rows(tb.Rows.Count - 1)
         End With
-        JS_Data.JS_FixNull(ItemData)
-        If ItemData.Rows.Count > 0 Then Return ItemData.Rows(ItemData.Rows.Count - 1)
         Return Nothing
     End Function
     ''' <summary>
