@@ -67,6 +67,7 @@ Namespace DevExpress.XtraGrid.Views.Base
             Finally
                 m_syncing = False
             End Try
+            ed.IsModified = False
             If ed.Parent IsNot g Then g.Controls.Add(ed)
             ed.Bounds = New Rectangle(r.X, r.Y, Math.Max(r.Width, 60), Math.Max(r.Height, ed.Height))
             ed.Visible = True
@@ -74,9 +75,10 @@ Namespace DevExpress.XtraGrid.Views.Base
             ed.Focus()
         End Sub
 
-        ' Writes the editor's value into the row when it differs from the cell's.
+        ' Writes the editor's value into the row when it was changed in the editor (typed or picked) and differs from the cell's; an
+        ' unchanged editor leaves what code wrote into the row meanwhile (a dialog opened from its button).
         Private Function PostInplace() As Boolean
-            If m_inplace Is Nothing OrElse Not IsValidRowHandle(m_inplaceRow) Then Return True
+            If m_inplace Is Nothing OrElse Not m_inplace.IsModified OrElse Not IsValidRowHandle(m_inplaceRow) Then Return True
             Dim v As Object = m_inplace.EditValue
             Dim old As Object = GetRowCellValue(m_inplaceRow, m_inplaceCol)
             Dim same As Boolean = Object.Equals(v, old) OrElse ((v Is Nothing OrElse TypeOf v Is DBNull OrElse (TypeOf v Is String AndAlso CStr(v) = "")) AndAlso (old Is Nothing OrElse TypeOf old Is DBNull))
