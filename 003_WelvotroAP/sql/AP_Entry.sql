@@ -26,6 +26,14 @@ CREATE TABLE AP_tblApprovedLog (
 
 DELIMITER //
 
+-- A document's state as the lists colour it (AP_iColor) and the dashboard's tiles count it: 0 closed, 2 awaiting approval (iApp
+-- below 3), and of the approved by its due date 3 not yet due, 4 due today, 5 overdue; 0 with no due date.
+CREATE FUNCTION AP_fnDueColor(iClosed TINYINT, iApp TINYINT, DueDate DATE) RETURNS TINYINT
+BEGIN
+    RETURN CASE WHEN iClosed <> 0 THEN 0 WHEN iApp < 3 THEN 2 WHEN DueDate > CURDATE() THEN 3 WHEN DueDate = CURDATE() THEN 4
+                WHEN DueDate < CURDATE() THEN 5 ELSE 0 END;
+END //
+
 -- The document's number, date, memo, approval and closing status, creator (no map row for TransID: no row), and UserID's part in
 -- its approval (AP_frmApproval): IsMnger (manages the creator), iUserLevel (level in AD_tblApproval), iUserApp (0 no approver,
 -- 1 may approve, 2 has approved), ProgrPer (how far the document is carried out, by the map's ProgrFn; not tracked, 0).

@@ -104,8 +104,7 @@ END //
 -- by its lines' first delivery date, 3 not yet due, 4 due today, 5 overdue.
 CREATE FUNCTION PM_fnOrderColor(MRowID VARCHAR(20)) RETURNS TINYINT READS SQL DATA
 BEGIN
-    RETURN (SELECT CASE WHEN o.iClosed <> 0 THEN 0 WHEN o.iApp < 3 THEN 2 WHEN MIN(d.DevDate) > CURDATE() THEN 3
-                        WHEN MIN(d.DevDate) = CURDATE() THEN 4 WHEN MIN(d.DevDate) < CURDATE() THEN 5 ELSE 0 END
+    RETURN (SELECT AP_fnDueColor(o.iClosed, o.iApp, MIN(d.DevDate))
               FROM PM_tblOrder o LEFT JOIN PM_tblOrderItem d ON d.MRowID = o.MRowID WHERE o.MRowID = MRowID GROUP BY o.MRowID, o.iClosed, o.iApp);
 END //
 

@@ -67,13 +67,12 @@ BEGIN
 END //
 
 -- The plans (alias M) with the share of their lines' quantity already delivered (ProgrSM, percent, from the delivery notes' lines
--- that carry the same order lines). iColor, on UserID's own plans, is the state SO's list colours (SM_fnOrderColor) by the plan's
--- approval and its end date Date2: 0 closed, 2 awaiting approval, 3 not yet due, 4 due today, 5 overdue.
+-- that carry the same order lines). iColor, on UserID's own plans, is the state SO's list colours (AP_fnDueColor) by the plan's
+-- approval and its end date Date2.
 CREATE PROCEDURE SM_spMaster_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
     SET @SM_sql = CONCAT('SELECT M.* FROM (SELECT m.*, DATE_FORMAT(m.MasterDate, ''%Y/%m'') AS PeriodID, ',
-        'IF(m.CreatorID = ?, CASE WHEN m.iClosed <> 0 THEN 0 WHEN m.iApp < 3 THEN 2 WHEN DATE(m.Date2) > CURDATE() THEN 3 ',
-        'WHEN DATE(m.Date2) = CURDATE() THEN 4 WHEN DATE(m.Date2) < CURDATE() THEN 5 ELSE 0 END, 0) AS iColor, ',
+        'IF(m.CreatorID = ?, AP_fnDueColor(m.iClosed, m.iApp, DATE(m.Date2)), 0) AS iColor, ',
         'IFNULL((SELECT ROUND(100 * LEAST(1, IFNULL(SUM(d.QtyUM1), 0) / NULLIF(SUM(i.QtyUM1), 0)), 0) FROM SM_tblMasterItem i ',
         'LEFT JOIN SM_tblDeliverySub s ON s.SODRowID = i.SODRowID AND i.SODRowID <> '''' LEFT JOIN SM_tblDeliveryItem d ON d.RowID = s.RowID ',
         'WHERE i.MRowID = m.MRowID), 0) AS ProgrSM, ',

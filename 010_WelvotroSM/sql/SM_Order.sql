@@ -152,9 +152,7 @@ END //
 CREATE FUNCTION SM_fnOrderColor(MRowID VARCHAR(20)) RETURNS TINYINT
     READS SQL DATA
 BEGIN
-    RETURN (SELECT CASE WHEN o.iClosed <> 0 THEN 0 WHEN o.iApp < 3 THEN 2 WHEN DATE(o.DevDateShip) > CURDATE() THEN 3
-                        WHEN DATE(o.DevDateShip) = CURDATE() THEN 4 WHEN DATE(o.DevDateShip) < CURDATE() THEN 5 ELSE 0 END
-              FROM SM_tblOrder o WHERE o.MRowID = MRowID);
+    RETURN (SELECT AP_fnDueColor(o.iClosed, o.iApp, DATE(o.DevDateShip)) FROM SM_tblOrder o WHERE o.MRowID = MRowID);
 END //
 
 -- The order list of SM_frmOrder (alias S in the screen's Where), with the fields its header binds and its lines' totals (number and

@@ -88,13 +88,12 @@ END //
 
 -- The quote list of SM_frmQuote (alias Q in the screen's Where), with the fields its header binds and its lines' totals: the quotes
 -- of TransID; a picker passing another kind (SO's, SM_clsOrderGet) gets every quote. iColor, on UserID's own quotes, is the state SO's
--- list colours (SM_fnOrderColor) by the quote's approval and its expiry date ExpDate.
+-- list colours (AP_fnDueColor) by the quote's approval and its expiry date ExpDate.
 CREATE PROCEDURE SM_spQuote_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
     SET @SM_sql = CONCAT('SELECT Q.* FROM (SELECT q.*, DATE_FORMAT(q.QuoteDate, ''%Y/%m'') AS PeriodID, ',
         'IFNULL(c.ObjectName1, '''') AS ObjectName1, IFNULL(s.SNSigner, '''') AS SNSigner, SM_fnQuoteProgr(q.MRowID) AS ProgrSQ, ',
-        'IF(q.CreatorID = ?, CASE WHEN q.iClosed <> 0 THEN 0 WHEN q.iApp < 3 THEN 2 WHEN DATE(q.ExpDate) > CURDATE() THEN 3 ',
-        'WHEN DATE(q.ExpDate) = CURDATE() THEN 4 WHEN DATE(q.ExpDate) < CURDATE() THEN 5 ELSE 0 END, 0) AS iColor, ',
+        'IF(q.CreatorID = ?, AP_fnDueColor(q.iClosed, q.iApp, DATE(q.ExpDate)), 0) AS iColor, ',
         '(SELECT IFNULL(SUM(d.OrglAmt), 0) FROM SM_tblQuoteItem d WHERE d.MRowID = q.MRowID) AS OrglAmt, ',
         '(SELECT IFNULL(SUM(d.BaseAmt), 0) FROM SM_tblQuoteItem d WHERE d.MRowID = q.MRowID) AS BaseAmt ',
         'FROM SM_tblQuote q LEFT JOIN CL_tblObjectList c ON c.ObjectID = q.ObjectID ',

@@ -78,9 +78,7 @@ END //
 CREATE FUNCTION CB_fnRequireColor(MRowID VARCHAR(20)) RETURNS TINYINT
     READS SQL DATA
 BEGIN
-    RETURN (SELECT CASE WHEN q.iClosed <> 0 THEN 0 WHEN q.iApp < 3 THEN 2 WHEN q.RequireDate > CURDATE() THEN 3
-                        WHEN q.RequireDate = CURDATE() THEN 4 WHEN q.RequireDate < CURDATE() THEN 5 ELSE 0 END
-              FROM CB_tblRequire q WHERE q.MRowID = MRowID);
+    RETURN (SELECT AP_fnDueColor(q.iClosed, q.iApp, q.RequireDate) FROM CB_tblRequire q WHERE q.MRowID = MRowID);
 END //
 
 -- The list of one menu (DP or DR); the find bar's Where uses R (the request) and A (the user's right on the menu for its branch). ProcPer

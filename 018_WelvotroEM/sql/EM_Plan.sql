@@ -188,8 +188,7 @@ END //
 -- first work date, 3 not yet due, 4 due today, 5 overdue.
 CREATE FUNCTION EM_fnOrderColor(MRowID VARCHAR(20)) RETURNS TINYINT READS SQL DATA
 BEGIN
-    RETURN (SELECT CASE WHEN o.iClosed <> 0 THEN 0 WHEN o.iApp < 3 THEN 2 WHEN MIN(m.WorkDate) > CURDATE() THEN 3
-                        WHEN MIN(m.WorkDate) = CURDATE() THEN 4 WHEN MIN(m.WorkDate) < CURDATE() THEN 5 ELSE 0 END
+    RETURN (SELECT AP_fnDueColor(o.iClosed, o.iApp, MIN(m.WorkDate))
               FROM EM_tblOrder o LEFT JOIN EM_tblOrderMac m ON m.MRowID = o.MRowID AND m.SessionID = ''
              WHERE o.MRowID = MRowID GROUP BY o.MRowID, o.iClosed, o.iApp);
 END //
