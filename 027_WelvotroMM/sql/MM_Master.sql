@@ -104,8 +104,7 @@ BEGIN
     DECLARE vClosed TINYINT;
     SELECT m.iApp, m.iClosed, (SELECT DATE(MAX(r.DevDate)) FROM MM_tblMasterR r WHERE r.MRowID = m.MRowID)
       INTO vApp, vClosed, vDue FROM MM_tblMaster m WHERE m.MRowID = MRowID;
-    RETURN CASE WHEN vClosed <> 0 THEN 9 WHEN vApp < 3 THEN 2 WHEN vDue > CURDATE() THEN 3 WHEN vDue = CURDATE() THEN 4
-                WHEN vDue < CURDATE() THEN 5 ELSE 0 END;
+    RETURN IF(vClosed <> 0, 9, AP_fnDueColor(0, vApp, vDue));
 END //
 
 -- The plans that Where selects (alias M = the plan; A = the user's right of menu TransID on its branch, read by the list's Except);

@@ -121,8 +121,7 @@ BEGIN
     DECLARE vClosed TINYINT;
     SELECT o.iApp, o.iClosed, (SELECT DATE(MAX(f.DateTime2)) FROM MM_tblOrderF f WHERE f.MRowID = o.MRowID AND f.IsScrap = 0)
       INTO vApp, vClosed, vDue FROM MM_tblOrder o WHERE o.MRowID = MRowID;
-    RETURN CASE WHEN vClosed <> 0 THEN 9 WHEN vApp < 3 THEN 2 WHEN vDue > CURDATE() THEN 3 WHEN vDue = CURDATE() THEN 4
-                WHEN vDue < CURDATE() THEN 5 ELSE 0 END;
+    RETURN IF(vClosed <> 0, 9, AP_fnDueColor(0, vApp, vDue));
 END //
 
 -- The orders of TransID (every order for a caller that is not itself an order, MO or OO) that Where selects (alias M = the order; A = the user's right on its branch, read by the list's Except);
