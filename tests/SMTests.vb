@@ -533,15 +533,15 @@ Public Class SMTests
         Assert.Equal({"11"}, Proc("SM_spDeliveryItem_LimitSO", "SessionID", "T7S5", "MRowID", "").Rows.Cast(Of DataRow).Select(Function(r) CDec(r("QtyUM")).ToString("0")).ToArray())
     End Sub
 
-    ' SI's order picker lists the customer's approved order and brings in what is left of its line, 4 of 10; 5 is refused as more than
-    ' the order holds, 4 saves.
-    <Fact>
-    Public Sub Delivery_PickingAnOrderTakesWhatIsLeftAndRefusesMore()
+    ' SI's order picker lists the customer's approved order and brings in what is left of its line, 4 of 10 (or the order's number
+    ' typed does); 5 is refused as more than the order holds, 4 saves.
+    <Theory, InlineData(False), InlineData(True)>
+    Public Sub Delivery_PickingAnOrderTakesWhatIsLeftAndRefusesMore(typed As Boolean)
         OrderSixDelivered()
         Exec("UPDATE SM_tblOrder SET OrderDate = CURDATE(), DebtObjID = ObjectID, StaffID = '" & Staff & "', PaymentID = '" & Pay & "' WHERE MRowID = 'T7SO'")
         Exec("UPDATE SM_tblOrderItem SET QtyUM1 = 10, VatID = 'T7V' WHERE RowID = 'T7SOL'")
         Dim screen = NewNote("SI")
-        PickFrom(Of Welvotro.SM.SM_frmDeliveryGSO)(screen, "txtSOID", "OrderID", "T7SO-1")
+        If typed Then Take(screen, "txtSOID", "T7SO-1") Else PickFrom(Of Welvotro.SM.SM_frmDeliveryGSO)(screen, "txtSOID", "OrderID", "T7SO-1")
         Assert.Equal(Item & " 4", Cell(screen, "dgvItem", "ItemID") & " " & Cell(screen, "dgvItem", "QtyUM"))
         Session.Find(Of GridView)(screen, "dgvAcct").SetRowCellValue(0, "OffAcctID", "632T7")
         Session.Find(Of GridView)(screen, "dgvAcct").SetRowCellValue(0, "DisAcctID", "521T7")
@@ -554,10 +554,10 @@ Public Class SMTests
         Assert.Equal({"10"}, Rows(delivered))
     End Sub
 
-    ' SI's requisition picker brings in the customer's approved requisition T7IS-1 of 10 of the item, with its receiver and driver: 15
-    ' is refused as more than the requisition line holds, 10 saves.
-    <Fact>
-    Public Sub Delivery_PickingARequisitionSavesWhatItHoldsAndRefusesMore()
+    ' SI's requisition picker (or its number typed) brings in the customer's approved requisition T7IS-1 of 10 of the item, with its
+    ' receiver and driver: 15 is refused as more than the requisition line holds, 10 saves.
+    <Theory, InlineData(False), InlineData(True)>
+    Public Sub Delivery_PickingARequisitionSavesWhatItHoldsAndRefusesMore(typed As Boolean)
         Clear()
         Exec("DELETE FROM IM_tblRequireItem WHERE MRowID = 'T7IS'")
         Exec("DELETE FROM IM_tblRequire WHERE MRowID = 'T7IS'")
@@ -565,7 +565,7 @@ Public Class SMTests
         Exec("INSERT INTO IM_tblRequire (MRowID, TransIV, DevReceiver, DevDriver) VALUES ('T7IS', 'SI', 'T7 nhận', 'T7 lái')")
         Exec("INSERT INTO IM_tblRequireItem (RowID, MRowID, ItemID, QtyUM1) VALUES ('T7ISL', 'T7IS', '" & Item & "', 10)")
         Dim screen = NewNote("SI")
-        PickFrom(Of Welvotro.SM.SM_frmDeliveryGIS)(screen, "txtISID", "DocumentID", "T7IS-1")
+        If typed Then Take(screen, "txtISID", "T7IS-1") Else PickFrom(Of Welvotro.SM.SM_frmDeliveryGIS)(screen, "txtISID", "DocumentID", "T7IS-1")
         Assert.Equal("T7 nhận T7 lái", Session.Find(Of Control)(screen, "txtDevReceiver").Text & " " & Session.Find(Of Control)(screen, "txtDevDriver").Text)
         Session.Find(Of GridView)(screen, "dgvAcct").SetRowCellValue(0, "OffAcctID", "632T7")
         Session.Find(Of GridView)(screen, "dgvAcct").SetRowCellValue(0, "DisAcctID", "521T7")

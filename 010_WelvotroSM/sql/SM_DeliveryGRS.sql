@@ -1,7 +1,8 @@
 -- The requisition lines a note (IS, SM_frmDeliveryGIS) or a return (IR) may take, with what is left of each in the base unit (its
 -- quantity less the notes' lines that carry it), priced as on the order line it came from (the requisition's project, the order line's
 -- signal; the other fields of a note's line as SM_spDeliveryItem_GSO gives them): IsLoad 0, every line of the
--- requisitions picked under SessionID; IsLoad 1, the lines ticked under SessionID. The picker keeps a ticked line by its
+-- requisitions picked under SessionID; IsLoad 1, the lines ticked under SessionID, or those left of the requisition whose number
+-- the screen typed and passes as SessionID. The picker keeps a ticked line by its
 -- requisition's row, line and number under the source's prefix (ISMRowID, ISDRowID, ISID or IR...).
 
 DELIMITER //
@@ -30,7 +31,8 @@ BEGIN
                    x.QtyUM1 - IFNULL((SELECT SUM(d.QtyUM1) FROM SM_tblDeliverySub b JOIN SM_tblDeliveryItem d ON d.RowID = b.RowID
                                       WHERE b.IRSRowID = x.RowID), 0) AS QtyLeft FROM IM_tblRequireItem x) q ON q.RowID = i.RowID
      WHERE e.TransID = TransID AND IF(IFNULL(IsLoad, 0),
-              EXISTS (SELECT 1 FROM CZ_tblItemList t WHERE t.SessionID = SessionID AND t.mRowID = i.MRowID AND t.dRowID = i.RowID),
+              EXISTS (SELECT 1 FROM CZ_tblItemList t WHERE t.SessionID = SessionID AND t.mRowID = i.MRowID AND t.dRowID = i.RowID)
+              OR (e.DocumentID = SessionID AND q.QtyLeft > 0),
               EXISTS (SELECT 1 FROM CZ_tblSelectedList l WHERE l.SessionID = SessionID AND l.MRowID = i.MRowID) AND q.QtyLeft > 0)
      ORDER BY e.DocumentDate, e.DocumentID, i.iRow;
 END //

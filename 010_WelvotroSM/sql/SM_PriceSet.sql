@@ -100,7 +100,8 @@ DELIMITER //
 
 -- The order lines a note may take (SM_frmDeliveryGSO, SM_clsDelivery.ItemSO_Get), with what is left to deliver of each (its quantity
 -- less the saved notes' lines that carry it): IsLoad 0, every line of the orders picked under SessionID (CZ_tblSelectedList); IsLoad
--- 1, the lines ticked under SessionID (CZ_tblItemList mRowID/dRowID) as new note lines, priced as on the order. The screen takes the
+-- 1, the lines ticked under SessionID (CZ_tblItemList mRowID/dRowID), or those left of the order whose number the screen typed and
+-- passes as SessionID, as new note lines, priced as on the order. The screen takes the
 -- first line's order, requisition and note numbers (SOID, RSID, SIID) into its boxes and reads the lines' flags (IsScale...).
 CREATE PROCEDURE SM_spDeliveryItem_GSO(IN SessionID VARCHAR(20), IN TransID VARCHAR(10), IN IsLoad BOOLEAN)
 BEGIN
@@ -123,7 +124,8 @@ BEGIN
       JOIN (SELECT x.RowID, x.QtyUM - IFNULL((SELECT SUM(d.QtyUM) FROM SM_tblDeliverySub b JOIN SM_tblDeliveryItem d ON d.RowID = b.RowID
                                                WHERE b.SODRowID = x.RowID), 0) AS QtyLeft FROM SM_tblOrderItem x) q ON q.RowID = o.RowID
      WHERE IF(IFNULL(IsLoad, 0),
-              EXISTS (SELECT 1 FROM CZ_tblItemList t WHERE t.SessionID = SessionID AND t.mRowID = o.MRowID AND t.dRowID = o.RowID),
+              EXISTS (SELECT 1 FROM CZ_tblItemList t WHERE t.SessionID = SessionID AND t.mRowID = o.MRowID AND t.dRowID = o.RowID)
+              OR (s.OrderID = SessionID AND q.QtyLeft > 0),
               EXISTS (SELECT 1 FROM CZ_tblSelectedList l WHERE l.SessionID = SessionID AND l.MRowID = o.MRowID) AND q.QtyLeft > 0)
      ORDER BY s.OrderDate, s.OrderID, o.iRow;
 END //
