@@ -2,8 +2,9 @@
 
 ' PM's screens opened from the menu: the purchase receipt (PI) and return (PT) saved with their lines and reopened, their stock
 ' lines, the invoice (PV) that bills a receipt's lines, the order (PO), request (PR) and price comparison (PC) saved and reopened, the
-' lines that plans and sales orders' materials offer, the header pickers that bring a source's lines in, the order's line tools, its
-' progress and dashboard tile, the request lines' plan numbers, and the report screens' layouts.
+' lines that plans and sales orders' materials offer, the header pickers (or a typed number) that bring a source's lines in, a line
+' weighed on the scale, the order's line tools, its progress and dashboard tile, the request lines' plan numbers, and the report
+' screens' layouts.
 <Collection("Program")>
 Public Class PMTests
     Private Const Vendor = "T9MV", Item = "T9PMI", Store = "T9PMK"
@@ -724,7 +725,8 @@ Public Class PMTests
 
     ' A picker of the new document's header (its box's button) brings in the lines of the source document of the vendor's that its list
     ' offers: the list found, every document and line ticked, and chosen, as the user does. The sources are each listed for the
-    ' picking document's own TransID, and each line chosen keeps its item.
+    ' picking document's own TransID, and each line chosen keeps its item. The source's number typed in the box (Enter) brings the
+    ' same lines.
     <Theory>
     <InlineData("PO", "txtPRID", "6")>
     <InlineData("PO", "txtPCID", "6")>
@@ -733,7 +735,9 @@ Public Class PMTests
     <InlineData("PT", "txtPIID", "5")>
     <InlineData("PR", "txtSOID", "8")>
     <InlineData("PR", "txtIPID", "4")>
-    Public Sub Picker_BringsTheSourcesLines(code As String, box As String, qty As String)
+    <InlineData("PI", "txtPOID", "10", True)>
+    <InlineData("PT", "txtPIID", "5", True)>
+    Public Sub Picker_BringsTheSourcesLines(code As String, box As String, qty As String, Optional typed As Boolean = False)
         Clear()
         Dim d = "CURDATE() - INTERVAL 1 DAY"
         Exec("DELETE FROM PM_tblRequestItem WHERE RowID = 'T9XPRD'")
@@ -760,6 +764,10 @@ Public Class PMTests
             Dim name = value.Split("="c)(0)
             If screen.Controls.Find(name, True).Any() Then Session.Enter(screen, name, If(value.Contains("="), value.Split("="c)(1), Vendor))
         Next
+        If typed Then
+            Session.Enter(screen, box, If(code = "PT", Rows("SELECT DocumentID FROM GA_tblEntry WHERE TransID = 'PI' AND ObjectID = '" & Vendor & "'")(0), "T9X" & box.Substring(3, 2)))
+            GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Session.Find(Of Control)(screen, box), {New KeyEventArgs(Keys.Enter)})
+        Else
         OnDialog(Of Form)(Sub(f)
                               Session.Find(Of JS_FindBar)(f, "JS_FindBar1").Find()
                               Session.Find(Of GridView)(f, "dgvList").SelectAll()
@@ -774,9 +782,31 @@ Public Class PMTests
                                        Dim pick = Session.Find(Of DevExpress.XtraEditors.ButtonEdit)(screen, box)
                                        pick.PerformClick(pick.Properties.Buttons(0))
                                    End Sub)
+        End If
         Dim lines = Session.Find(Of GridView)(screen, If(code = "PI" OrElse code = "PT", "dgvItem", "dgbItem"))
         Dim field = If(code = "PR", "QtyUM1", "QtyUM")
         Assert.Contains(Item & " " & qty, Enumerable.Range(0, lines.RowCount).Select(Function(n) String.Format("{0} {1:0}", lines.GetRowCellValue(n, "ItemID"), lines.GetRowCellValue(n, field))))
+    End Sub
+
+    ' A line weighed in the scale dialog that PI's F12 opens (saved on the dialog's session) comes onto the receipt as a weighed line of
+    ' its item, and saves with it.
+    <Fact>
+    Public Sub Receipt_TakesALineWeighedOnTheScaleAndSavesIt()
+        Clear()
+        Call New Welvotro.SS.SS_clsSetup With {.UserID = JS_LoginID, .PortName = ""}.DataSave()
+        Dim screen = NewHeader("PI")
+        OnDialog(Of Welvotro.SS.SS_frmScaleItem)(Sub(f)
+                                                     Assert.True(New Welvotro.SS.SS_clsScaleItem With {.SessionID = f.SessionID, .TransID = "PI", .ViewI3ID = Item & "||", .StoreID = Store, .KgPack1 = 0.5D, .KgNet = 30D, .QtyUM1 = 30D, .QtyUM2 = 30D, .QtyUM3 = 30D}.Save())
+                                                     f.ScanCount += 1
+                                                 End Sub, Sub() GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(screen, {New KeyEventArgs(Keys.F12)}))
+        Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
+        For Each cell In {"VatID=T9M10", "IvmAcctID=1561", "CostUM=1000"}
+            lines.SetRowCellValue(0, cell.Split("="c)(0), cell.Split("="c)(1))
+        Next
+        Using Session.Answer(DialogResult.Cancel)
+            Session.Press(screen, "btnSave")
+        End Using
+        Assert.Equal({Item & " 30 1 30000"}, Rows("SELECT CONCAT(i.ItemID, ' ', ROUND(i.QtyUM), ' ', i.IsScale, ' ', ROUND(i.BaseAmtBefVat)) FROM PM_tblReceiveItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID WHERE e.ObjectID = '" & Vendor & "'"))
     End Sub
 
     ' The order's line tools (PO's Tools): a tool picked for a line of the order shown saves onto the line.

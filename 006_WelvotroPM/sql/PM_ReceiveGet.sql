@@ -1,7 +1,8 @@
 -- What a receipt (PI) or a return (PT) takes in from the documents before it (PM_frmReceiveGPO, PM_frmReturnGPI, PM_clsReceiveGet,
 -- PM_clsReceive.ItemPO_Get/ItemPI_Get): the lines of the orders (PO) still to receive, and the lines of the receipts still to return.
 -- The picker lists them for the documents picked under SessionID (CZ_tblSelectedList); IsLoad takes the lines ticked
--- (CZ_tblItemList.dRowID) as new lines of the screen, for the balance, in PM_spReceiveItem_Load's columns.
+-- (CZ_tblItemList.dRowID), or all those left of the document whose number the screen typed and passes as SessionID, as new lines
+-- of the screen, for the balance, in PM_spReceiveItem_Load's columns.
 
 DELIMITER //
 
@@ -17,7 +18,7 @@ BEGIN
       LEFT JOIN CL_tblItemList c ON c.ItemID = d.ItemID
       LEFT JOIN (SELECT i.PODRowID, SUM(i.QtyUM) AS QtyRec FROM PM_tblReceiveItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID
                   WHERE e.TransID = 'PI' AND i.PODRowID <> '' GROUP BY i.PODRowID) r ON r.PODRowID = d.RowID
-     WHERE d.MRowID IN (SELECT s.MRowID FROM CZ_tblSelectedList s WHERE s.SessionID = SessionID)
+     WHERE (d.MRowID IN (SELECT s.MRowID FROM CZ_tblSelectedList s WHERE s.SessionID = SessionID) OR o.OrderID = SessionID)
        AND d.QtyUM - IFNULL(r.QtyRec, 0) > 0;
     IF IFNULL(IsLoad, 0) THEN
         DELETE t FROM PM_tmpReceiveItem t WHERE t.SessionID = SessionID;
@@ -32,7 +33,7 @@ BEGIN
                d.BaseAmtBefVat * g.QtyBal / d.QtyUM, d.VatID, d.OrglAmtVat * g.QtyBal / d.QtyUM, d.BaseAmtVat * g.QtyBal / d.QtyUM,
                IF(d.StoreID = '', IFNULL(c.StoreID, ''), d.StoreID), IFNULL(c.IvmAcctID, ''), d.Remark1, d.Remark2, d.iRow
           FROM PM_tmpGet g JOIN PM_tblOrderItem d ON d.RowID = g.PODRowID LEFT JOIN CL_tblItemList c ON c.ItemID = d.ItemID
-         WHERE g.PODRowID IN (SELECT l.dRowID FROM CZ_tblItemList l WHERE l.SessionID = SessionID);
+         WHERE g.PODRowID IN (SELECT l.dRowID FROM CZ_tblItemList l WHERE l.SessionID = SessionID) OR g.POID = SessionID;
         CALL PM_spReceiveItem_Load('', TransID, SessionID, TRUE);
         DELETE t FROM PM_tmpReceiveItem t WHERE t.SessionID = SessionID;
     ELSE
@@ -54,7 +55,7 @@ BEGIN
       LEFT JOIN CL_tblItemList c ON c.ItemID = d.ItemID
       LEFT JOIN (SELECT i.PODRowID, SUM(i.QtyUM) AS QtyRet FROM PM_tblReceiveItem i JOIN GA_tblEntry t ON t.MRowID = i.MRowID
                   WHERE t.TransID = 'PT' AND i.PODRowID <> '' GROUP BY i.PODRowID) r ON r.PODRowID = d.RowID
-     WHERE e.TransID = 'PI' AND d.MRowID IN (SELECT s.MRowID FROM CZ_tblSelectedList s WHERE s.SessionID = SessionID)
+     WHERE e.TransID = 'PI' AND (d.MRowID IN (SELECT s.MRowID FROM CZ_tblSelectedList s WHERE s.SessionID = SessionID) OR e.DocumentID = SessionID)
        AND d.QtyUM - IFNULL(r.QtyRet, 0) > 0;
     IF IFNULL(IsLoad, 0) THEN
         DELETE t FROM PM_tmpReceiveItem t WHERE t.SessionID = SessionID;
@@ -70,7 +71,7 @@ BEGIN
                d.BaseAmtBefVat * g.QtyBal / d.QtyUM, d.VatID, d.OrglAmtVat * g.QtyBal / d.QtyUM, d.BaseAmtVat * g.QtyBal / d.QtyUM,
                d.StoreID, d.LocalID, d.IvmAcctID, d.Remark1, d.Remark2, d.iRow
           FROM PM_tmpGet g JOIN PM_tblReceiveItem d ON d.RowID = g.PODRowID
-         WHERE g.PODRowID IN (SELECT l.dRowID FROM CZ_tblItemList l WHERE l.SessionID = SessionID);
+         WHERE g.PODRowID IN (SELECT l.dRowID FROM CZ_tblItemList l WHERE l.SessionID = SessionID) OR g.PIID = SessionID;
         CALL PM_spReceiveItem_Load('', 'PT', SessionID, TRUE);
         DELETE t FROM PM_tmpReceiveItem t WHERE t.SessionID = SessionID;
     ELSE
@@ -88,8 +89,8 @@ END //
 DELIMITER ;
 
 -- What an order (PO) takes from the purchase requests (PM_frmOrderGPR, PM_clsOrder.ItemPR_Get): the lines of the requests picked
--- under SessionID with what orders took of them and the balance (in the item's stock unit); IsLoad takes the lines ticked as new
--- lines of the order, in PM_spOrderItem_Load's columns.
+-- under SessionID with what orders took of them and the balance (in the item's stock unit); IsLoad takes the lines ticked (or all
+-- those left of the request whose number is typed, passed as SessionID) as new lines of the order, in PM_spOrderItem_Load's columns.
 DELIMITER //
 
 CREATE PROCEDURE PM_spOrderItem_GPR(IN SessionID VARCHAR(20), IN IsLoad BOOLEAN)
@@ -103,7 +104,7 @@ BEGIN
       LEFT JOIN CL_tblItemList c ON c.ItemID = d.ItemID
       LEFT JOIN (SELECT i.PRDRowID, SUM(i.QtyUM1) AS QtyOrd FROM PM_tblOrderItem i WHERE i.PRDRowID <> '' GROUP BY i.PRDRowID) o
              ON o.PRDRowID = d.RowID
-     WHERE d.MRowID IN (SELECT s.MRowID FROM CZ_tblSelectedList s WHERE s.SessionID = SessionID)
+     WHERE (d.MRowID IN (SELECT s.MRowID FROM CZ_tblSelectedList s WHERE s.SessionID = SessionID) OR q.RequestID = SessionID)
        AND d.QtyUM1 - IFNULL(o.QtyOrd, 0) > 0;
     IF IFNULL(IsLoad, 0) THEN
         DELETE t FROM PM_tmpOrderItem t WHERE t.SessionID = SessionID;
@@ -113,7 +114,7 @@ BEGIN
                d.SizeID, d.AbcID, g.UMID, g.QtyBal, g.QtyBal, d.CostUM1, g.QtyBal * d.CostUM1, g.QtyBal * d.CostUM1, g.QtyBal * d.CostUM1,
                g.QtyBal * d.CostUM1, IFNULL(c.VatID1, ''), d.MarginPer, d.Remark1, d.Remark2, d.iRow
           FROM PM_tmpGet g JOIN PM_tblRequestItem d ON d.RowID = g.PRDRowID LEFT JOIN CL_tblItemList c ON c.ItemID = d.ItemID
-         WHERE g.PRDRowID IN (SELECT l.dRowID FROM CZ_tblItemList l WHERE l.SessionID = SessionID);
+         WHERE g.PRDRowID IN (SELECT l.dRowID FROM CZ_tblItemList l WHERE l.SessionID = SessionID) OR g.PRID = SessionID;
         CALL PM_spOrderItem_Load('', SessionID, TRUE);
         DELETE t FROM PM_tmpOrderItem t WHERE t.SessionID = SessionID;
     ELSE
@@ -139,7 +140,7 @@ BEGIN
       FROM PM_tblOrderItem d JOIN PM_tblOrder o ON o.MRowID = d.MRowID
       LEFT JOIN CL_tblItemList c ON c.ItemID = d.ItemID
       LEFT JOIN (SELECT i.PODRowID, SUM(i.QtyUM) AS QtyOrd FROM PM_tblOrderItem i WHERE i.PODRowID <> '' GROUP BY i.PODRowID) k ON k.PODRowID = d.RowID
-     WHERE d.MRowID IN (SELECT s.MRowID FROM CZ_tblSelectedList s WHERE s.SessionID = SessionID) AND d.QtyUM - IFNULL(k.QtyOrd, 0) > 0;
+     WHERE (d.MRowID IN (SELECT s.MRowID FROM CZ_tblSelectedList s WHERE s.SessionID = SessionID) OR o.OrderID = SessionID) AND d.QtyUM - IFNULL(k.QtyOrd, 0) > 0;
     IF IFNULL(IsLoad, 0) THEN
         DELETE t FROM PM_tmpOrderItem t WHERE t.SessionID = SessionID;
         INSERT INTO PM_tmpOrderItem (SessionID, RowID, MRowID, SOMRowID, MPMRowID, PRMRowID, POMRowID, SODRowID, PRDRowID, PODRowID, DevDate, StoreID,
@@ -152,7 +153,7 @@ BEGIN
                d.BaseAmtBefVat * g.QtyBal / d.QtyUM, d.VatID, d.OrglAmtVat * g.QtyBal / d.QtyUM, d.BaseAmtVat * g.QtyBal / d.QtyUM, d.MarginPer,
                d.Remark1, d.Remark2, d.ProjID, d.iRow
           FROM PM_tmpGet g JOIN PM_tblOrderItem d ON d.RowID = g.PODRowID
-         WHERE g.PODRowID IN (SELECT l.dRowID FROM CZ_tblItemList l WHERE l.SessionID = SessionID);
+         WHERE g.PODRowID IN (SELECT l.dRowID FROM CZ_tblItemList l WHERE l.SessionID = SessionID) OR g.POID = SessionID;
         CALL PM_spOrderItem_Load('', SessionID, TRUE);
         DELETE t FROM PM_tmpOrderItem t WHERE t.SessionID = SessionID;
     ELSE
@@ -176,7 +177,7 @@ BEGIN
       LEFT JOIN (SELECT i.SODRowID, SUM(i.QtyUM1) AS QtyOrd FROM PM_tblOrderItem i WHERE NOT IsPR AND i.SODRowID <> '' GROUP BY i.SODRowID
                  UNION ALL
                  SELECT r.SODRowID, SUM(r.QtyUM1) FROM PM_tblRequestItem r WHERE IsPR AND r.SODRowID <> '' GROUP BY r.SODRowID) k ON k.SODRowID = d.RowID
-     WHERE d.MRowID IN (SELECT s.MRowID FROM CZ_tblSelectedList s WHERE s.SessionID = SessionID) AND d.QtyUM1 - IFNULL(k.QtyOrd, 0) > 0;
+     WHERE (d.MRowID IN (SELECT s.MRowID FROM CZ_tblSelectedList s WHERE s.SessionID = SessionID) OR o.OrderID = SessionID) AND d.QtyUM1 - IFNULL(k.QtyOrd, 0) > 0;
 END //
 
 CREATE PROCEDURE PM_spOrderItem_GSO(IN SessionID VARCHAR(20), IN IsLoad BOOLEAN)
@@ -188,7 +189,7 @@ BEGIN
                QtyUM1, VatID, Remark1, iRow)
         SELECT SessionID, PM_fnNewID(), '', g.SOMRowID, g.SODRowID, g.DevDate, g.StoreID, g.ItemID, g.ColorID, g.SizeID, g.AbcID, g.UMID, g.QtyBal,
                g.QtyBal, g.VatID, g.Remark1, 0
-          FROM PM_tmpGet g WHERE g.SODRowID IN (SELECT l.SODRowID FROM CZ_tblItemList l WHERE l.SessionID = SessionID);
+          FROM PM_tmpGet g WHERE g.SODRowID IN (SELECT l.SODRowID FROM CZ_tblItemList l WHERE l.SessionID = SessionID) OR g.SOID = SessionID;
         CALL PM_spOrderItem_Load('', SessionID, TRUE);
         DELETE t FROM PM_tmpOrderItem t WHERE t.SessionID = SessionID;
     ELSE
@@ -206,7 +207,7 @@ BEGIN
                Remark1, iRow)
         SELECT SessionID, PM_fnNewID(), '', g.SOMRowID, g.SODRowID, g.DevDate, g.StoreID, g.ItemID, g.ColorID, g.SizeID, g.AbcID, g.QtyBal,
                g.Remark1, 0
-          FROM PM_tmpGet g WHERE g.SODRowID IN (SELECT l.SODRowID FROM CZ_tblItemList l WHERE l.SessionID = SessionID);
+          FROM PM_tmpGet g WHERE g.SODRowID IN (SELECT l.SODRowID FROM CZ_tblItemList l WHERE l.SessionID = SessionID) OR g.SOID = SessionID;
         CALL PM_spRequestItem_Load('', SessionID, TRUE);
         DELETE t FROM PM_tmpRequestItem t WHERE t.SessionID = SessionID;
     ELSE
@@ -251,7 +252,8 @@ DELIMITER ;
 
 -- What a receipt takes from the stock requirements to receive (IR, PM_frmReceiveGIR) and a return from those to issue (IS,
 -- PM_frmReturnGIS): the lines of the requirements picked under SessionID (quantities in the item's stock unit) less what receipts
--- (returns) took of them (IRSRowID: the requirement line); IsLoad takes the lines ticked as new lines.
+-- (returns) took of them (IRSRowID: the requirement line); IsLoad takes the lines ticked (or those left of the requirement whose
+-- number is typed, passed as SessionID) as new lines.
 DELIMITER //
 
 CREATE PROCEDURE PM_spGet_IRS(IN SessionID VARCHAR(20), IN TransID VARCHAR(10), IN IsLoad BOOLEAN)
@@ -266,14 +268,14 @@ BEGIN
       LEFT JOIN CL_tblItemList c ON c.ItemID = d.ItemID
       LEFT JOIN (SELECT i.IRSRowID, SUM(i.QtyUM1) AS QtyRec FROM PM_tblReceiveItem i JOIN GA_tblEntry t ON t.MRowID = i.MRowID
                   WHERE t.TransID = TransID AND i.IRSRowID <> '' GROUP BY i.IRSRowID) k ON k.IRSRowID = d.RowID
-     WHERE d.MRowID IN (SELECT s.MRowID FROM CZ_tblSelectedList s WHERE s.SessionID = SessionID) AND d.QtyUM1 - IFNULL(k.QtyRec, 0) > 0;
+     WHERE (d.MRowID IN (SELECT s.MRowID FROM CZ_tblSelectedList s WHERE s.SessionID = SessionID) OR e.DocumentID = SessionID) AND d.QtyUM1 - IFNULL(k.QtyRec, 0) > 0;
     IF IFNULL(IsLoad, 0) THEN
         DELETE t FROM PM_tmpReceiveItem t WHERE t.SessionID = SessionID;
         INSERT INTO PM_tmpReceiveItem (SessionID, RowID, MRowID, SOMRowID, MPMRowID, POMRowID, IRSRowID, ItemID, ColorID, SizeID, AbcID, LotID,
                UMID, QtyUM, QtyUM1, VatID, StoreID, LocalID, IvmAcctID, Remark1, iRow)
         SELECT SessionID, PM_fnNewID(), '', g.SOMRowID, g.MPMRowID, g.POMRowID, g.PODRowID, g.ItemID, g.ColorID, g.SizeID, g.AbcID, g.LotID,
                g.UMID, g.QtyBal, g.QtyBal, g.VatID, g.StoreID, g.LocalID, g.IvmAcctID, g.Remark1, g.iRow
-          FROM PM_tmpGet g WHERE g.PODRowID IN (SELECT l.dRowID FROM CZ_tblItemList l WHERE l.SessionID = SessionID);
+          FROM PM_tmpGet g WHERE g.PODRowID IN (SELECT l.dRowID FROM CZ_tblItemList l WHERE l.SessionID = SessionID) OR g.IRID = SessionID;
         CALL PM_spReceiveItem_Load('', TransID, SessionID, TRUE);
         DELETE t FROM PM_tmpReceiveItem t WHERE t.SessionID = SessionID;
     ELSE
@@ -296,7 +298,7 @@ DELIMITER ;
 
 -- What an order takes from the price comparisons (PM_frmOrderGPC): the lines of the comparisons picked under SessionID whose chosen
 -- vendor (iVendorGet: 0 to 3) is ObjectID, at that vendor's price, less what orders took of their request lines; IsLoad takes the
--- lines ticked (CZ_tblItemList.dRowID: the request line) as new lines.
+-- lines ticked (CZ_tblItemList.dRowID: the request line), or those of the comparison whose number is typed (SessionID), as new lines.
 DELIMITER //
 
 CREATE PROCEDURE PM_spOrderItem_GPC(IN SessionID VARCHAR(20), IN ObjectID VARCHAR(50), IN IsLoad BOOLEAN)
@@ -313,7 +315,7 @@ BEGIN
       JOIN PM_tblRequestItem r ON r.RowID = d.PRDRowID
       LEFT JOIN CL_tblItemList c ON c.ItemID = r.ItemID
       LEFT JOIN (SELECT i.PRDRowID, SUM(i.QtyUM1) AS QtyOrd FROM PM_tblOrderItem i WHERE i.PRDRowID <> '' GROUP BY i.PRDRowID) k ON k.PRDRowID = d.PRDRowID
-     WHERE d.MRowID IN (SELECT s.MRowID FROM CZ_tblSelectedList s WHERE s.SessionID = SessionID)
+     WHERE (d.MRowID IN (SELECT s.MRowID FROM CZ_tblSelectedList s WHERE s.SessionID = SessionID) OR p.EntryID = SessionID)
        AND CASE d.iVendorGet WHEN 1 THEN d.Vendor1ID WHEN 2 THEN d.Vendor2ID WHEN 3 THEN d.Vendor3ID ELSE d.Vendor0ID END = IFNULL(ObjectID, '')
        AND d.QtyUM1 - IFNULL(k.QtyOrd, 0) > 0;
     IF IFNULL(IsLoad, 0) THEN
@@ -323,7 +325,7 @@ BEGIN
         SELECT SessionID, PM_fnNewID(), '', g.PRMRowID, g.PCMRowID, g.PRDRowID, g.DevDate, g.StoreID, g.ItemID, g.ColorID, g.SizeID, g.AbcID, g.UMID,
                g.QtyUM * g.QtyBal / g.QtyUM1, g.QtyBal, g.CostUM, g.CostUM * g.QtyUM * g.QtyBal / g.QtyUM1, g.CostUM * g.QtyUM * g.QtyBal / g.QtyUM1,
                g.CostUM * g.QtyUM * g.QtyBal / g.QtyUM1, g.CostUM * g.QtyUM * g.QtyBal / g.QtyUM1, g.VatID, g.Remark, 0
-          FROM PM_tmpGet g WHERE g.PRDRowID IN (SELECT l.dRowID FROM CZ_tblItemList l WHERE l.SessionID = SessionID);
+          FROM PM_tmpGet g WHERE g.PRDRowID IN (SELECT l.dRowID FROM CZ_tblItemList l WHERE l.SessionID = SessionID) OR g.PCID = SessionID;
         CALL PM_spOrderItem_Load('', SessionID, TRUE);
         DELETE t FROM PM_tmpOrderItem t WHERE t.SessionID = SessionID;
     ELSE
@@ -334,8 +336,9 @@ END //
 
 DELIMITER ;
 
--- What a receipt (or return, TransIV) takes from the labels scanned under SessionID (SS_frmScaleItem, SS_frmIdentityRget: SS_tmpIdentity):
--- a line a label, its item, store, place and weighed quantities, as new lines of the document.
+-- What a receipt (or return, TransIV) takes from the labels scanned under SessionID (SS_frmIdentityRget: SS_tmpIdentity), a line a label,
+-- its item, store, place and weighed quantities, and from the scale (SS_frmScaleItem: SS_tmpItemScale, weighed lines; the item is the
+-- first part of ViewI3ID), as new lines of the document.
 DELIMITER //
 
 CREATE PROCEDURE PM_spReceiveItem_GSS(IN SessionID VARCHAR(20), IN TransIV VARCHAR(10))
@@ -350,6 +353,12 @@ BEGIN
       JOIN SS_tblIdentityList l ON l.IdentityID = s.IdentityID
       LEFT JOIN CL_tblItemList c ON c.ItemID = l.ItemID
      WHERE s.SessionID = SessionID;
+    INSERT INTO PM_tmpReceiveItem (SessionID, RowID, MRowID, ItemID, AbcID, UMID, QtyUM, QtyUM1, QtyUM2, QtyUM3, VatID, StoreID, LocalID, IvmAcctID,
+           IsScale, RdRowID, iRow)
+    SELECT SessionID, PM_fnNewID(), '', SUBSTRING_INDEX(s.ViewI3ID, '|', 1), s.AbcID, IFNULL(c.UMID1, ''), s.QtyUM1, s.QtyUM1, s.QtyUM2, s.QtyUM3,
+           IFNULL(c.VatID1, ''), s.StoreID, s.LocalID, IFNULL(c.IvmAcctID, ''), 1, s.RdRowID, s.RowNo
+      FROM SS_tmpItemScale s LEFT JOIN CL_tblItemList c ON c.ItemID = SUBSTRING_INDEX(s.ViewI3ID, '|', 1)
+     WHERE s.SessionID = SessionID AND s.ViewI3ID <> '';
     CALL PM_spReceiveItem_Load('', TransIV, SessionID, TRUE);
     DELETE t FROM PM_tmpReceiveItem t WHERE t.SessionID = SessionID;
 END //
