@@ -1490,6 +1490,56 @@ Public Class MMTests
         Next
     End Sub
 
+    ' MF takes order T38O-31's driver and mobile number onto its delivery page; saved, the receipt shows both again on reopen.
+    <Fact>
+    Public Sub Receipt_ShowsItsDriverAndMobileAgainOnReopen()
+        ReceiptOrder()
+        Exec("UPDATE MM_tblOrder SET DevDriver = 'Anh Tài', DevMobile = '0903123456' WHERE MRowID = 'T38O31'")
+        Try
+            Dim id = Session.Find(Of Control)(EnterReceipt("T38 nhập giao"), "txtMRowID").Text
+            Dim screen = Session.Open("MF")
+            Dim list = Session.Find(Of GridView)(screen, "dgvList")
+            list.FocusedRowHandle = Enumerable.Range(0, list.RowCount).Single(Function(i) CStr(list.GetRowCellValue(i, "MRowID")) = id)
+            Application.DoEvents()
+            Assert.Equal("Anh Tài 0903123456", Session.Find(Of Control)(screen, "txtDevDriver").Text & " " & Session.Find(Of Control)(screen, "txtDevMobile").Text)
+        Finally
+            ReceiptOrderClear()
+        End Try
+    End Sub
+
+    ' OO T38O-41, 100 KG of a paper counted in sheets (its unit 2, 10 a KG), saved with its store, shows it again on reopen; OF from
+    ' it with 400.4 sheets typed (QtyUM) rounds them to 400 and works them out into 40 KG, which its saved receipt puts into stock.
+    <Fact>
+    Public Sub OutsourcedOrder_KeepsItsStoreAndItsReceiptWorksATypedQuantityIntoUnitOne()
+        Exec("INSERT IGNORE INTO CL_tblItemUM (UMID, UMName1) VALUES ('KG', 'Kg'), ('TO', 'Tờ')")
+        Exec("REPLACE INTO CL_tblItemList (ItemID, ItemName1, UMID, UMID1, UMID2, Factor, Factor1, iDecUM1, iItem) VALUES ('T38C', 'Giấy thử', 'TO', 'KG', 'TO', 10, 10, 2, 7)")
+        Exec("REPLACE INTO MM_tblOrder (MRowID, OrderID, OrderDate, BranchID, TransID) VALUES ('T38O41', 'T38O-41', CURDATE(), '" & JS_BranchID & "', 'OO')")
+        Exec("REPLACE INTO MM_tblOrderF (RowID, MRowID, FItemID, UMID, QtyUM, QtyUM1, QtyUM2) VALUES ('T38F41', 'T38O41', 'T38C', 'TO', 1000, 100, 1000)")
+        Dim receipt As New MM.MM_clsProduct With {.Trans = New JS_clsTrans With {.TransID = "OF"}, .SessionID = "T38O-41"}
+        Try
+            Dim order As New MM.MM_clsOrder With {.Trans = New JS_clsTrans With {.TransID = "OO"}, .iSave = 3, .SessionID = JS_NewID()}
+            order.ListLoad(" WHERE M.MRowID = 'T38O41'")
+            order.ListPosition()("StoreID") = "T38K1"
+            Assert.True(order.ListSave())
+            order.ListLoad(" WHERE M.MRowID = 'T38O41'")
+            Assert.Equal("T38K1", order.ListPosition()("StoreID"))
+            receipt.ListLoad(" WHERE 1 = 0")
+            receipt.ListAdd()
+            receipt.ItemFLoad(False)
+            receipt.ItemMOF_Get()
+            Dim line = receipt.ItemFData.Rows(0)
+            line("QtyUM") = 400.4D
+            Call New OM.OM_Calc(True).CalcQty(line, "QtyUM")
+            receipt.SessionID = JS_NewID()
+            Assert.True(receipt.ItemFSave() AndAlso receipt.ListSave())
+            Assert.Equal({"400.00 40.00 40.00"}, Rows("SELECT CONCAT(ROUND(f.QtyUM, 2), ' ', ROUND(f.QtyUM1, 2), ' ', ROUND(k.QtyUM1, 2)) FROM MM_tblProductF f JOIN IM_tblEntryItem k ON k.RowID = f.RowID WHERE f.MOMRowID = 'T38O41'"))
+        Finally
+            If receipt.ListData.Rows.Count > 0 Then Exec("CALL MM_spProduct_Del('" & CStr(receipt.ListPosition()("MRowID")) & "')")
+            Exec("DELETE FROM MM_tblOrderF WHERE MRowID = 'T38O41'")
+            Exec("DELETE FROM MM_tblOrder WHERE MRowID = 'T38O41'")
+        End Try
+    End Sub
+
     ' MO's progress: order T38O-31 of 20, of which MF receives 5, shows 25 % received, and on Sửa its branch and wrap stay shut.
     <Fact>
     Public Sub Order_ShowsWhatItsReceiptsTookAndLocksItsBranchOnEdit()

@@ -112,6 +112,7 @@ Public Class GA_clsEntryDev
             .SqlParaAdd("@DevTruck", DevTruck)
             .SqlParaAdd("@DevAddr", DevAddr)
             .SqlParaAdd("@DevTel", DevTel)
+            .SqlParaAdd("@DevMobile", DevMobile)
             .SqlParaAdd("@DevRemark", DevRemark)
 
             .SqlParaAdd("@Invoice", Invoice)

@@ -85,7 +85,7 @@ BEGIN
         'IFNULL(d.InvBuyer, '''') AS InvBuyer, IFNULL(d.InvMode, '''') AS InvMode, IFNULL(d.InvRemark, '''') AS InvRemark, ',
         'IFNULL(d.DevTruckID, '''') AS DevTruckID, IFNULL(d.DevShipper, '''') AS DevShipper, IFNULL(d.DevReceiver, '''') AS DevReceiver, ',
         'IFNULL(d.DevDriver, '''') AS DevDriver, IFNULL(d.DevAddr, '''') AS DevAddr, IFNULL(d.DevTel, '''') AS DevTel, ',
-        'IFNULL(d.DevWeigh, '''') AS DevWeigh, '''' AS DevMobile, 0 AS Inherited, '''' AS SysID, e.CreatorID, e.CreatedDate ',
+        'IFNULL(d.DevWeigh, '''') AS DevWeigh, IFNULL(d.DevMobile, '''') AS DevMobile, 0 AS Inherited, '''' AS SysID, e.CreatorID, e.CreatedDate ',
         'FROM GA_tblEntry e LEFT JOIN CL_tblObjectList o ON o.ObjectID = e.ObjectID ',
         'LEFT JOIN GA_tblEntryDev d ON d.MRowID = e.MRowID AND d.SessionID = '''' ',
         'WHERE IF(? = ''OV'', e.TransID IN (''OF'', ''OT''), e.TransID = ?)) G ',

@@ -42,7 +42,7 @@ ALTER TABLE MM_tmpProductM ADD SessionID VARCHAR(20) NOT NULL FIRST, DROP PRIMAR
 DELIMITER //
 
 -- Adds (a new key when MRowID is empty; an empty number with IsAutoID gets the next one on FixedID) or changes a receipt and puts
--- the lines staged under SessionID in place of its old ones. Returns MRowID, DocumentID, IsReturn.
+-- the delivery/invoice data and the lines staged under SessionID in place of its old ones. Returns MRowID, DocumentID, IsReturn.
 CREATE PROCEDURE MM_spProduct_Save(IN MRowID VARCHAR(20), IN DocumentID VARCHAR(50), IN DocumentDate DATE, IN Memo1 VARCHAR(250),
     IN Memo2 VARCHAR(250), IN ObjectID VARCHAR(50), IN BranchID VARCHAR(10), IN TransID VARCHAR(10), IN iData TINYINT, IN iApp TINYINT,
     IN DebtDate DATE, IN DebtAcctID VARCHAR(50), IN PaymentID VARCHAR(50), IN VatAcctID VARCHAR(50), IN ExpAcctID VARCHAR(50),
@@ -80,6 +80,10 @@ BEGIN
            p.StopHour = IFNULL(StopHour, 0), p.IsWrap = IFNULL(IsWrap, 0), p.IsOT = IFNULL(IsOT, 0), p.IsNoneVat = IFNULL(IsNoneVat, 0),
            p.IsNoneCost = IFNULL(IsNoneCost, 0), p.iSource = IFNULL(iSource, 0)
      WHERE p.MRowID = vID;
+    IF EXISTS (SELECT 1 FROM GA_tblEntryDev v WHERE v.SessionID = SessionID) THEN
+        DELETE v FROM GA_tblEntryDev v WHERE v.MRowID = vID AND v.SessionID = '';
+        UPDATE GA_tblEntryDev v SET v.MRowID = vID, v.SessionID = '' WHERE v.SessionID = SessionID;
+    END IF;
     IF EXISTS (SELECT 1 FROM MM_tmpProductF t WHERE t.SessionID = SessionID) THEN
         DELETE f FROM MM_tblProductF f WHERE f.MRowID = vID;
         INSERT INTO MM_tblProductF (RowID, MRowID, SOMRowID, MPMRowID, MOMRowID, IRSRowID, SODRowID, FItemID, FColorID, FSizeID, AbcID, LotID,
@@ -131,10 +135,10 @@ BEGIN
 END //
 
 -- The product, scrap and service lines of receipt MRowID (IsTemp: those staged under the session given as MRowID), with the item's
--- units and the order's number; IsScrap (a Boolean) and iItem (a byte) as their tables hold them, since the screen's line split reads
--- them by type (a UNION would widen them). RItemID is the item of the sales order line (else the line's own), which OF's double-click
--- compares; the lines keep no label (IdentityID) and no scale flag (IsScale), since their save passes neither; iLocked 2 on an OF
--- line that an invoice (OI) took.
+-- units (iDecUM and Factor too, which the quantity calculation reads) and the order's number; IsScrap (a Boolean) and iItem (a byte)
+-- as their tables hold them, since the screen's line split reads them by type (a UNION would widen them). RItemID is the item of the
+-- sales order line (else the line's own), which OF's double-click compares; the lines keep no label (IdentityID) and no scale flag
+-- (IsScale), since their save passes neither; iLocked 2 on an OF line that an invoice (OI) took.
 CREATE PROCEDURE MM_spProductF_Load(IN MRowID VARCHAR(20), IN IsTemp BOOLEAN)
 BEGIN
     DROP TEMPORARY TABLE IF EXISTS MM_tmpLoadF;
@@ -146,7 +150,8 @@ BEGIN
            q.ProjID, q.JobID, q.CostID, q.UMID, q.QtyUM, q.CostOM, q.AmtBefVat, q.VatID, q.AmtOfVat, q.AmtBefVat + q.AmtOfVat AS AmtAftVat, q.IsScrap, q.Remark1, q.Remark2,
            q.ViewF3ID, q.iRow, IFNULL(c.ItemName1, '') AS ItemName1, IFNULL(c.UMID1, '') AS UMID1, IFNULL(c.UMID2, '') AS UMID2, IFNULL(c.UMID3, '') AS UMID3,
            IFNULL(c.iDecUM1, 0) AS iDecUM1, IFNULL(c.iDecUM2, 0) AS iDecUM2, IFNULL(c.iDecUM3, 0) AS iDecUM3, IFNULL(c.Factor1, 1) AS Factor1,
-           IFNULL(c.Factor3, 0) AS Factor3, IFNULL(c.IsColor, 0) AS IsColor, IFNULL(c.IsSize, 0) AS IsSize, c.iItem, IFNULL(o.OrderID, '') AS MOID,
+           IFNULL(c.Factor3, 0) AS Factor3, IFNULL(c.iDecUM, 0) AS iDecUM, IFNULL(c.Factor, 0) AS Factor, IFNULL(c.IsColor, 0) AS IsColor,
+           IFNULL(c.IsSize, 0) AS IsSize, c.iItem, IFNULL(o.OrderID, '') AS MOID,
            IFNULL(l.LotNo, '') AS LotNo, IF(EXISTS (SELECT 1 FROM OM_tblInvoiceItem v WHERE v.OFMRowID = q.MRowID AND q.MRowID <> ''
            AND v.FItemID = q.FItemID AND v.FColorID = q.FColorID AND v.FSizeID = q.FSizeID), 2, 0) AS iLocked, '' AS CellHint,
            IFNULL(d.ItemID, q.FItemID) AS RItemID, '' AS IdentityID, 0 AS IsScale

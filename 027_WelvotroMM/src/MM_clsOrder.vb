@@ -204,6 +204,7 @@ Public Class MM_clsOrder
             .SqlParaAdd("@DevAddr", _RowCur("DevAddr"))
             .SqlParaAdd("@DevTel", _RowCur("DevTel"))
             .SqlParaAdd("@DevMobile", _RowCur("DevMobile"))
+            .SqlParaAdd("@StoreID", _RowCur("StoreID"))
             .SqlParaAdd("@IsWrap", _RowCur("IsWrap"))
             .SqlParaAdd("@IsDebtM", _RowCur("IsDebtM"))
             .SqlParaAdd("@iApp", _RowCur("iApp"))
