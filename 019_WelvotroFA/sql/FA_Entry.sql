@@ -81,7 +81,7 @@ BEGIN
         'IFNULL(v.InvRemark, '''') AS InvRemark, IFNULL(v.CusNo, '''') AS CusNo, v.CusDate, IFNULL(v.CusNationID, '''') AS CusNationID, ',
         'IFNULL(v.CusText, '''') AS CusText, IFNULL(v.CusItem, '''') AS CusItem, IFNULL(v.CusTruck, '''') AS CusTruck, ',
         'IFNULL(v.DevTruckID, '''') AS DevTruckID, IFNULL(v.DevShipper, '''') AS DevShipper, IFNULL(v.DevReceiver, '''') AS DevReceiver, ',
-        'IFNULL(v.DevDriver, '''') AS DevDriver, IFNULL(v.DevAddr, '''') AS DevAddr, IFNULL(v.DevTel, '''') AS DevTel, '''' AS DevMobile, ',
+        'IFNULL(v.DevDriver, '''') AS DevDriver, IFNULL(v.DevAddr, '''') AS DevAddr, IFNULL(v.DevTel, '''') AS DevTel, IFNULL(v.DevMobile, '''') AS DevMobile, ',
         'e.iData, IFNULL(f.IsImport, 0) AS IsImport, IFNULL(f.IsPT, 0) AS IsPT, IFNULL(f.IsTransfer, 0) AS IsTransfer, IFNULL(f.IsST, 0) AS IsST, ',
         'e.iApp, 0 AS Inherited, e.iClosed, e.SysID, e.CreatorID, e.CreatedDate, ',
         '(SELECT IFNULL(SUM(d.BaseAmtBefVat + d.BaseAmtVat), 0) FROM FA_tblEntryDetail d WHERE d.MRowID = e.MRowID AND d.SessionID = '''') AS BaseAmtAftVat ',
