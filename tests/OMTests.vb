@@ -401,6 +401,20 @@ Public Class OMTests
         Assert.Equal({"70"}, Rows("CALL MM_spProductF_GMO('T8OM', 'OF', '', 0)", "QtyUM1").Select(Function(q) CDec(q).ToString("0.##")).ToArray())
     End Sub
 
+    ' OV with the receipt's number typed in its box: the receipt's line is taken as its picker takes it.
+    <Fact>
+    Public Sub Invoice_TypedReceiptNumberTakesItsLines()
+        Clear()
+        Receipt()
+        Dim screen = Session.Open("OV")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "slkObjectID", Vendor)
+        Session.Enter(screen, "txtOFID", "T8OF-1")
+        Invoke(Session.Find(Of Control)(screen, "btnOFID"), "OnClick", EventArgs.Empty)
+        Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
+        Assert.Equal("1 T8OF-1 " & Item & " 40", lines.RowCount & " " & lines.GetRowCellValue(0, "OFID") & " " & lines.GetRowCellValue(0, "FItemID") & " " & CDec(lines.GetRowCellValue(0, "QtyUM")).ToString("0.##"))
+    End Sub
+
     ' Once an invoice bills all of a receipt's lines, the next invoice's picker no longer lists the receipt.
     <Fact>
     Public Sub Invoice_PickerLeavesOutAReceiptAlreadyBilled()
@@ -770,10 +784,13 @@ Public Class OMTests
         Exec("INSERT INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, ObjectID, BranchID, TransID, iApp) VALUES ('T8RQ9', 'T8RQ-9', CURDATE(), '" & Vendor & "', '" & JS_BranchID & "', '" & trans & "', 3)")
         Exec("INSERT INTO IM_tblRequire (MRowID, TransIV, DevDriver) VALUES ('T8RQ9', '" & code & "', 'Anh Tư')")
         Exec("INSERT INTO IM_tblRequireItem (RowID, MRowID, MOMRowID, ItemID, QtyUM1, StoreID) VALUES ('T8RQ9I', 'T8RQ9', 'T8OO1', '" & item & "', 10, 'T8OK')")
+        Exec("INSERT IGNORE INTO CL_tblStoreList (StoreID, StoreName1, iStore) VALUES ('T8OG', 'Kho nhà gia công thử', 2)")
+        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('T8K1', 'Kho thử', 0)")
+        JS_dtAcct = Nothing
         Dim screen = Session.Open(code)
         Session.Press(screen, "btnAdd")
         Session.Enter(screen, "slkObjectID", Vendor)
-        Session.Enter(screen, "cmbStageID", "T8OS")
+        If code <> "OE" Then Session.Enter(screen, "cmbStageID", "T8OS")
         If code = "OE" OrElse code = "OI" Then Session.Enter(screen, "cmbIEModeID", "T8" & code)
         Dim picker = Session.Find(Of DevExpress.XtraEditors.ButtonEdit)(screen, box)
         OnDialog(Of T)(Sub(f)
@@ -799,15 +816,26 @@ Public Class OMTests
     End Sub
 
     ' OE's picker of issue requisitions (IS) and OI's of receive requisitions (IR) for the vendor: the material's line is taken, with
-    ' the line's order and the requisition's driver.
+    ' the line's order, the requisition's driver and the order's stage (OE, with none typed, takes it), and the document saves.
     <Theory>
-    <InlineData("OE", "IS", "txtISID")>
-    <InlineData("OI", "IR", "txtIRID")>
-    Public Sub Material_RequisitionPickerTakesTheRequisitionsLine(code As String, trans As String, box As String)
+    <InlineData("OE", "IS", "txtISID", "T8OK", "T8OG")>
+    <InlineData("OI", "IR", "txtIRID", "T8OG", "T8OK")>
+    Public Sub Material_RequisitionPickerTakesTheRequisitionsLine(code As String, trans As String, box As String, store1 As String, store2 As String)
         Dim screen = If(code = "OE", Requisition(Of Welvotro.MM.MM_frmMaterialGIS)(code, trans, box, "T8OM"), Requisition(Of Welvotro.MM.MM_frmMaterialGIR)(code, trans, box, "T8OM"))
         Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
         Assert.Equal("T8OM 10", lines.GetRowCellValue(0, "ItemID") & " " & CDec(lines.GetRowCellValue(0, "QtyUM1")).ToString("0.##"))
-        Assert.Equal("T8OO-1 Anh Tư", Session.Find(Of Control)(screen, "txtMOID").Text & " " & Session.Find(Of Control)(screen, "txtDevDriver").Text)
+        Assert.Equal("T8OO-1 Anh Tư T8OS", Session.Find(Of Control)(screen, "txtMOID").Text & " " & Session.Find(Of Control)(screen, "txtDevDriver").Text & " " & Session.Find(Of Control)(screen, "cmbStageID").Text)
+        ' The stock the line leaves from, and what the vendor holds of the order (an OI may take back no more).
+        Exec("REPLACE INTO IM_tblEntryItem (RowID, MRowID, MOMRowID, ItemID, StoreID, QtyUM1, IsInput) VALUES ('T8OS0', 'T8OS0', '', 'T8OM', '" & store1 & "', 100, 1), ('T8OE1M', 'T8OE1', 'T8OO1', 'T8OM', '', 150, 0)")
+        Session.Enter(screen, "txtDocumentID", "T8" & code & "-8")
+        Session.Enter(screen, "txtMemo1", "Gia công thử")
+        lines.SetRowCellValue(0, "StoreID1", store1)
+        lines.SetRowCellValue(0, "StoreID2", store2)
+        lines.SetRowCellValue(0, "IvmAcctID", "T8K1")
+        Save(screen)
+        Assert.Equal({"T8OS 10"}, Rows("SELECT CONCAT(m.StageID, ' ', ROUND(i.QtyUM1)) FROM GA_tblEntry e JOIN IM_tblMove m ON m.MRowID = e.MRowID JOIN IM_tblMoveItem i ON i.MRowID = e.MRowID WHERE e.DocumentID = 'T8" & code & "-8'"))
+        Exec("DELETE m, i FROM GA_tblEntry e JOIN IM_tblMoveItem m ON m.MRowID = e.MRowID JOIN IM_tblEntryItem i ON i.MRowID = e.MRowID WHERE e.DocumentID = 'T8" & code & "-8'")
+        Exec("DELETE FROM IM_tblEntryItem WHERE RowID = 'T8OS0'")
     End Sub
 
     ' OO's picker of outsourcing requirements (OR): the vendor's approved requirement of 30 of the product at the order's stage is

@@ -146,8 +146,8 @@ BEGIN
 END //
 
 -- The receipt lines an invoice may take: of the receipts (OF) and returns (OT) picked under SessionID (CZ_tblSelectedList), their
--- product lines of data set iData that no invoice holds; IsLoad takes the lines picked (CZ_tblItemList.dRowID) and stages them
--- under SessionID with the receipts' prices.
+-- product lines of data set iData that no invoice holds; IsLoad takes the lines picked (CZ_tblItemList.dRowID), or all of the
+-- receipt whose number is SessionID (typed in the box), and stages them under SessionID with the receipts' prices.
 CREATE PROCEDURE OM_spInvoiceItem_GOF(IN SessionID VARCHAR(20), IN iData TINYINT, IN IsLoad BOOLEAN)
 BEGIN
     DELETE t FROM OM_tmpInvoiceItem t WHERE t.SessionID = SessionID;
@@ -157,9 +157,9 @@ BEGIN
            f.AmtBefVat, f.VatID, f.AmtOfVat, g.TransID = 'OT', f.Remark1, f.Remark2
       FROM GA_tblEntry g JOIN MM_tblProductF f ON f.MRowID = g.MRowID
      WHERE g.TransID IN ('OF', 'OT') AND g.iData = IFNULL(iData, g.iData) AND f.IsScrap = 0
-       AND g.MRowID IN (SELECT s.MRowID FROM CZ_tblSelectedList s WHERE s.SessionID = SessionID)
+       AND (g.MRowID IN (SELECT s.MRowID FROM CZ_tblSelectedList s WHERE s.SessionID = SessionID) OR (IFNULL(IsLoad, 0) AND g.DocumentID = SessionID))
        AND NOT EXISTS (SELECT 1 FROM OM_tblInvoiceItem i WHERE i.RowID = f.RowID)
-       AND (IFNULL(IsLoad, 0) = 0 OR f.RowID IN (SELECT c.dRowID FROM CZ_tblItemList c WHERE c.SessionID = SessionID));
+       AND (IFNULL(IsLoad, 0) = 0 OR f.RowID IN (SELECT c.dRowID FROM CZ_tblItemList c WHERE c.SessionID = SessionID) OR g.DocumentID = SessionID);
     CALL OM_spInvoiceItem_Load(SessionID, TRUE);
     IF IFNULL(IsLoad, 0) = 0 THEN DELETE t FROM OM_tmpInvoiceItem t WHERE t.SessionID = SessionID; END IF;
 END //

@@ -95,12 +95,13 @@ BEGIN
     DEALLOCATE PREPARE IM_stmt;
 END //
 
--- The header of requisition ISRID, its key or number (a voucher issues against it).
+-- The header of requisition ISRID, its key or number (a voucher issues against it); its stage is that of the order its lines name.
 CREATE PROCEDURE IM_spRequire_Get(IN TransIV VARCHAR(10), IN ISRID VARCHAR(20), IN OrderID VARCHAR(50))
 BEGIN
     SELECT e.MRowID, e.DocumentID, e.DocumentDate, e.Memo1, e.Memo2, e.ObjectID, e.BranchID, e.TransID, q.TransRQ, q.TransIV, q.IEModeID,
            q.IEModeID AS IEModeID1, q.IEModeID AS IEModeID2, q.ObjectID2, q.AssignTo, q.DevTruckID, q.DevAddr, q.DevDate,
-           q.DevShipper, q.DevReceiver, q.DevDriver, '' AS StageID, FALSE AS IsWrap, '' AS DevTel, '' AS DevMobile
+           q.DevShipper, q.DevReceiver, q.DevDriver, FALSE AS IsWrap, '' AS DevTel, '' AS DevMobile,
+           IFNULL((SELECT MAX(o.StageID) FROM IM_tblRequireItem i JOIN MM_tblOrder o ON o.MRowID = i.MOMRowID WHERE i.MRowID = e.MRowID), '') AS StageID
       FROM GA_tblEntry e JOIN IM_tblRequire q ON q.MRowID = e.MRowID
      WHERE e.MRowID = ISRID OR e.DocumentID = ISRID OR (IFNULL(ISRID, '') = '' AND e.DocumentID = OrderID);
 END //

@@ -390,7 +390,7 @@ Public Class MM_clsMaterial
 
     End Sub
     ''' <summary>
-    ''' Same header fill as InfoMO_Get, taken from the request; an empty result changes nothing.
+    ''' Same header fill as InfoMO_Get, taken from the request; an empty result changes nothing, nor does an empty stage.
     ''' </summary>
     Public Sub InfoIS_Get(ByVal _ISID As String, ByVal _MOID As String)
         Dim R As DataRow
@@ -412,7 +412,7 @@ Public Class MM_clsMaterial
         With ListPosition()
 
             .Item("ObjectID") = R("ObjectID")
-            .Item("StageID") = R("StageID")
+            If Not R("StageID").Equals("") Then .Item("StageID") = R("StageID")
             .Item("DevShipper") = R("DevShipper")
             .Item("DevReceiver") = R("DevReceiver")
             .Item("DevDriver") = R("DevDriver")
