@@ -50,14 +50,17 @@ Public Class IMTests
         JS_dtAcct = Nothing : JS_dtStore = Nothing : JS_dtObject = Nothing : JS_dtItem = Nothing : JS_dtUnit = Nothing
     End Sub
 
-    ' A receipt (II) or issue (IE) of qty of the item in store at cost, dated day, saved as IM's voucher screen saves it.
-    Private Shared Function Stock(transID As String, store As String, qty As Decimal, cost As Decimal, day As Date, Optional rsLine As String = "") As IM_clsInside
+    ' A receipt (II) or issue (IE) of qty of the item in store at cost, dated day (and the driver typed on its delivery page), saved as
+    ' IM's voucher screen saves it.
+    Private Shared Function Stock(transID As String, store As String, qty As Decimal, cost As Decimal, day As Date, Optional rsLine As String = "",
+                                  Optional driver As String = "") As IM_clsInside
         Dim doc As New IM_clsInside With {.Trans = New JS_clsTrans With {.TransID = transID}, .iSave = 2, .SessionID = JS_Funs.JS_NewID}
         doc.ListLoad(" WHERE (1=0)")
         doc.ListAdd()("DocumentDate") = day
         doc.ItemLoad(True)
         Dim line = doc.ItemNew(False)
         line("ItemID") = Item : line("StoreID") = store : line("IvmAcctID") = Acct : line("QtyUM1") = qty : line("CostAmt") = cost : line("IRSRowID") = rsLine
+        If driver <> "" Then Assert.True(New AP.GA_clsEntryDev With {.SessionID = doc.SessionID, .iSave = 2, .DevDriver = driver}.DevSave())
         Assert.True(doc.ItemSave() AndAlso doc.ListSave())
         Return doc
     End Function
@@ -1439,5 +1442,70 @@ Public Class IMTests
         Dim shown = Session.Printed(screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Last())
         Assert.Equal({"Kho: Kho một", Item & " Hàng chuyển thử   KG 10 12 0 0", "Kho: Kho hai", Item & " Hàng chuyển thử   KG 20 24 0 0"},
                      shown.Where(Function(t) t.StartsWith("Kho: ") OrElse t.StartsWith(Item)).Select(Function(t) If(t.StartsWith(Item), t, t.Substring(0, 12))))
+    End Sub
+
+    ' The driver typed on the delivery page goes on the voucher: an IT (typed, then edited with another driver) and an II reopen with it.
+    <Fact>
+    Public Sub Delivery_TypedOnATransferAndAReceipt_ComesBackWithThemOnReopen()
+        Clear()
+        Stock("II", S1, 10D, 1000D, Today)
+        Dim screen = TransferTyped()
+        For Each driver In {"Anh Tài", "Anh Tư"}
+            If driver = "Anh Tư" Then Session.Press(screen, "btnEdit")
+            Session.Enter(screen, "txtDevDriver", driver)
+            Using Session.Answer(DialogResult.Cancel)
+                Session.Press(screen, "btnSave")
+            End Using
+        Next
+        Dim reopened = Session.Open("IT")
+        Dim list = Session.Find(Of GridView)(reopened, "dgvList")
+        list.FocusedRowHandle = Enumerable.Range(0, list.RowCount).First(Function(i) CStr(list.GetRowCellValue(i, "Memo1")) = "Chuyển kho thử")
+        Assert.Equal("Anh Tư", Session.Find(Of Control)(reopened, "txtDevDriver").Text)
+        Dim receipt = Stock("II", S2, 1D, 100D, Today, driver:="Chị Hoa")
+        receipt.ListLoad(" WHERE (G.MRowID='" & CStr(receipt.ListPosition()("MRowID")) & "')")
+        Assert.Equal("Chị Hoa", CStr(receipt.ListData.Rows(0)("DevDriver")))
+    End Sub
+
+    ' A number typed in a take-from box (Enter; handed on as the session) loads that document's lines as its picker does: IT from an
+    ' IS, IS from a sales order.
+    <Fact>
+    Public Sub NumberTyped_InATakeFromBox_LoadsThatDocumentsLines()
+        Clear()
+        Dim rs As New IM_clsRequire With {.Trans = New JS_clsTrans With {.TransID = "IS"}, .iSave = 2, .SessionID = JS_Funs.JS_NewID}
+        rs.ListLoad(" WHERE (1=0)")
+        rs.ListAdd()("DocumentID") = "T9MYS"
+        rs.ItemLoad(True)
+        Dim line = rs.ItemNew()
+        line("ItemID") = Item : line("StoreID") = S1 : line("QtyUM1") = 6D
+        Assert.True(rs.ItemSave() AndAlso rs.ListSave())
+        Exec("INSERT INTO SM_tblOrder (MRowID, OrderID, OrderDate, ObjectID, BranchID, TransID) VALUES ('T9MSO', 'T9MSO', CURDATE(), 'T9MO', '" & JS_BranchID & "', 'SO')")
+        Exec("INSERT INTO SM_tblOrderItem (RowID, MRowID, ItemID, StoreID, QtyUM1) VALUES ('T9MSO1', 'T9MSO', '" & Item & "', '" & S1 & "', 5)")
+        For Each typed In {("IT", "txtISID", "T9MYS", "6"), ("IS", "txtSOID", "T9MSO", "5")}
+            Dim screen = Session.Open(typed.Item1)
+            Session.Press(screen, "btnAdd")
+            If typed.Item1 = "IS" Then
+                For Each box In {("slkObjectID", "T9MO"), ("slkAssignTo", JS_LoginID), ("cmbTransRQ", "SO"), ("slkTransIV", "IE")}
+                    Session.Enter(screen, box.Item1, box.Item2)
+                Next
+            End If
+            Dim edit = Session.Find(Of Control)(screen, typed.Item2)
+            Session.Enter(screen, typed.Item2, typed.Item3)
+            GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(edit, {New KeyEventArgs(Keys.Enter)})
+            Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
+            Assert.Equal({Item & " " & typed.Item4}, Enumerable.Range(0, lines.RowCount).Where(Function(i) CStr(lines.GetRowCellValue(i, "ItemID")) <> "").Select(Function(i) lines.GetRowCellValue(i, "ItemID") & " " & CDec(lines.GetRowCellValue(i, "QtyUM1")).ToString("0.##")))
+        Next
+    End Sub
+
+    ' A line weighed on IT's scale (under the transfer's session) comes in as a weighed line and is saved with the transfer.
+    <Fact>
+    Public Sub WeighedLine_ComesIntoATransferAndIsSavedWithIt()
+        Clear()
+        Dim doc = Move("IT", "", "", 0D, Sub(m)
+                                              Assert.True(New SS.SS_clsScaleItem With {.SessionID = m.SessionID, .TransID = "IT", .StoreID = S1, .ViewI3ID = Item & "||",
+                                                                                       .KgPack1 = 0.5D, .KgNet = 25D, .QtyUM1 = 25D, .QtyUM2 = 50D}.Save())
+                                              m.ItemSS_Get()("StoreID2") = S2
+                                          End Sub)
+        Assert.Equal({"25 50 1 " & S1 & " " & S2}, Rows("SELECT CONCAT(CAST(QtyUM1 AS SIGNED), ' ', CAST(QtyUM2 AS SIGNED), ' ', IsScale, ' ', StoreID1, ' ', StoreID2) " &
+                                                       "FROM IM_tblMoveItem WHERE MRowID = '" & CStr(doc.ListPosition()("MRowID")) & "'"))
     End Sub
 End Class

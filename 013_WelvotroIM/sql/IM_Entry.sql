@@ -138,9 +138,9 @@ BEGIN
     DEALLOCATE PREPARE IM_stmt;
 END //
 
--- Adds (iSave 2) or changes a document and puts the lines staged under SessionID in place of its old ones; returns MRowID,
--- DocumentID, IsReturn. An empty number with IsAutoID gets the next one on FixedID. iSource: the source MM's clearing (MOC) names.
--- Each line goes in or out as staged (IsInput); one staged without it by the kind (II in, else out).
+-- Adds (iSave 2) or changes a document and puts the delivery data and the lines staged under SessionID in place of its old ones;
+-- returns MRowID, DocumentID, IsReturn. An empty number with IsAutoID gets the next one on FixedID. iSource: the source MM's
+-- clearing (MOC) names. Each line goes in or out as staged (IsInput); one staged without it by the kind (II in, else out).
 CREATE PROCEDURE IM_spInside_Save(IN MRowID VARCHAR(20), IN DocumentID VARCHAR(50), IN DocumentDate DATE, IN EntryTime DATETIME,
     IN Memo1 VARCHAR(250), IN Memo2 VARCHAR(250), IN ObjectID VARCHAR(50), IN BranchID VARCHAR(10), IN TransID VARCHAR(10),
     IN IEModeID VARCHAR(50), IN StageID VARCHAR(50), IN DebtID VARCHAR(50), IN SysID VARCHAR(20), IN iData TINYINT, IN iApp TINYINT,
@@ -169,6 +169,10 @@ BEGIN
            e.iData = IFNULL(iData, 1), e.iApp = IFNULL(iApp, 3), e.SysID = IFNULL(SysID, '')
      WHERE e.MRowID = vID;
     REPLACE INTO IM_tblEntry (MRowID, IEModeID, StageID, DebtID) VALUES (vID, IFNULL(IEModeID, ''), IFNULL(StageID, ''), IFNULL(DebtID, ''));
+    IF EXISTS (SELECT 1 FROM GA_tblEntryDev v WHERE v.SessionID = SessionID) THEN
+        DELETE v FROM GA_tblEntryDev v WHERE v.MRowID = vID AND v.SessionID = '';
+        UPDATE GA_tblEntryDev v SET v.MRowID = vID, v.SessionID = '' WHERE v.SessionID = SessionID;
+    END IF;
     IF EXISTS (SELECT 1 FROM IM_tmpEntryItem t WHERE t.SessionID = SessionID) THEN
         DELETE i FROM IM_tblEntryItem i
          WHERE i.MRowID = vID AND NOT EXISTS (SELECT 1 FROM IM_tmpEntryItem t WHERE t.SessionID = SessionID AND t.RowID = i.RowID AND t.IsDel = 0

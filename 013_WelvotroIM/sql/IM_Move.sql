@@ -115,8 +115,8 @@ BEGIN
      WHERE m.MRowID = MRowID AND m.ItemID <> '';
 END //
 
--- Adds or changes a transfer and puts the lines staged under SessionID in place of its old ones; returns MRowID, DocumentID,
--- IsReturn. An empty number with IsAutoID gets the next one on FixedID.
+-- Adds or changes a transfer and puts the delivery/invoice data and the lines staged under SessionID in place of its old ones;
+-- returns MRowID, DocumentID, IsReturn. An empty number with IsAutoID gets the next one on FixedID.
 CREATE PROCEDURE IM_spMove_Save(IN MRowID VARCHAR(20), IN DocumentID VARCHAR(50), IN DocumentDate DATE, IN EntryTime DATETIME,
     IN Memo1 VARCHAR(250), IN Memo2 VARCHAR(250), IN ObjectID VARCHAR(50), IN ObjectID2 VARCHAR(50), IN BranchID VARCHAR(10),
     IN BranchID2 VARCHAR(10), IN TransID VARCHAR(10), IN IEModeID VARCHAR(50), IN StageID VARCHAR(50), IN OffAcctID VARCHAR(50),
@@ -139,6 +139,10 @@ BEGIN
     REPLACE INTO IM_tblMove (MRowID, ObjectID2, BranchID2, IEModeID, StageID, OffAcctID, ProjID, JobID, CostID, DebtID, iOffset, iSource)
     VALUES (vID, IFNULL(ObjectID2, ''), IFNULL(BranchID2, ''), IFNULL(IEModeID, ''), IFNULL(StageID, ''), IFNULL(OffAcctID, ''),
             IFNULL(ProjID, ''), IFNULL(JobID, ''), IFNULL(CostID, ''), IFNULL(DebtID, ''), IFNULL(iOffset, 0), IFNULL(iSource, 0));
+    IF EXISTS (SELECT 1 FROM GA_tblEntryDev v WHERE v.SessionID = SessionID) THEN
+        DELETE v FROM GA_tblEntryDev v WHERE v.MRowID = vID AND v.SessionID = '';
+        UPDATE GA_tblEntryDev v SET v.MRowID = vID, v.SessionID = '' WHERE v.SessionID = SessionID;
+    END IF;
     IF EXISTS (SELECT 1 FROM IM_tmpMoveItem t WHERE t.SessionID = SessionID) THEN
         DELETE i FROM IM_tblMoveItem i
          WHERE i.MRowID = vID AND NOT EXISTS (SELECT 1 FROM IM_tmpMoveItem t WHERE t.SessionID = SessionID AND t.RowID = i.RowID AND t.IsDel = 0);
@@ -244,7 +248,8 @@ BEGIN
 END //
 
 -- The lines of the IXs picked under SessionID (IsLoad 0: every line of the documents in CZ_tblSelectedList, less what INs took
--- in already; IsLoad 1: the lines ticked in CZ_tblItemList, dRowID = the IX line), as new IN lines (IXMRowID the IX).
+-- in already; IsLoad 1: the lines ticked in CZ_tblItemList, dRowID = the IX line, or, for a number typed in the box and handed on
+-- as SessionID, what is left of every line of that IX), as new IN lines (IXMRowID the IX).
 CREATE PROCEDURE IM_spMoveItem_GIX(IN SessionID VARCHAR(20), IN IsLoad BOOLEAN)
 BEGIN
     SET @IM_sid = SessionID;
@@ -252,38 +257,40 @@ BEGIN
     CREATE TEMPORARY TABLE IM_ttGet AS
     SELECT LEFT(REPLACE(UUID(), '-', ''), 20) AS RowID, '' AS MRowID, x.SOMRowID, x.MPMRowID, x.MOMRowID, x.MRowID AS IXMRowID, x.IRSRowID,
            x.SODRowID, x.ItemID, x.ColorID, x.SizeID, x.AbcID, x.LotID,
-           IF(IFNULL(IsLoad, 0), k.QtyUM1, x.QtyUM1 - IFNULL((SELECT SUM(n.QtyUM1) FROM IM_tblMoveItem n WHERE n.IXMRowID = x.MRowID AND n.MRowID <> x.MRowID AND n.ItemID = x.ItemID), 0)) AS QtyUM1,
-           IF(IFNULL(IsLoad, 0), k.QtyUM2, x.QtyUM2) AS QtyUM2, IF(IFNULL(IsLoad, 0), k.QtyUM3, x.QtyUM3) AS QtyUM3, x.CostAmt, x.StoreID1,
+           IF(k.dRowID IS NOT NULL, k.QtyUM1, x.QtyUM1 - IFNULL((SELECT SUM(n.QtyUM1) FROM IM_tblMoveItem n WHERE n.IXMRowID = x.MRowID AND n.MRowID <> x.MRowID AND n.ItemID = x.ItemID), 0)) AS QtyUM1,
+           IF(k.dRowID IS NOT NULL, k.QtyUM2, x.QtyUM2) AS QtyUM2, IF(k.dRowID IS NOT NULL, k.QtyUM3, x.QtyUM3) AS QtyUM3, x.CostAmt, x.StoreID1,
            x.RowID AS dRowID, x.StoreID2, x.LocalID1, x.LocalID2, x.IvmAcctID, x.IsFixed, x.IsScale, x.IdentityID, x.RdRowID, x.Remark1, x.Remark2, x.ViewF3ID,
            x.iRow, e.DocumentID
       FROM IM_tblMoveItem x JOIN GA_tblEntry e ON e.MRowID = x.MRowID
       LEFT JOIN CZ_tblItemList k ON k.SessionID = SessionID AND k.dRowID = x.RowID
-     WHERE (IFNULL(IsLoad, 0) AND k.dRowID IS NOT NULL)
+     WHERE (IFNULL(IsLoad, 0) AND (k.dRowID IS NOT NULL OR (e.DocumentID = SessionID AND e.TransID = 'IX')))
         OR (NOT IFNULL(IsLoad, 0) AND EXISTS (SELECT 1 FROM CZ_tblSelectedList s WHERE s.SessionID = SessionID AND s.MRowID = x.MRowID));
     CALL IM_spMoveItem_Out('FROM IM_ttGet q WHERE q.QtyUM1 > 0 OR ? = ''x''', '', ', q.dRowID, q.DocumentID');
     DROP TEMPORARY TABLE IF EXISTS IM_ttGet;
 END //
 
--- The lines of the issue requisitions (IS) picked under SessionID, less what transfers issued against them, as transfer lines.
+-- The lines of the issue requisitions (IS) picked under SessionID (or of the one whose number was typed in the box, handed on as
+-- SessionID with IsLoad), less what transfers issued against them, as transfer lines.
 CREATE PROCEDURE IM_spMoveItem_GRS(IN SessionID VARCHAR(20), IN TransIV VARCHAR(10), IN IsLoad BOOLEAN)
 BEGIN
     DROP TEMPORARY TABLE IF EXISTS IM_ttGet;
     CREATE TEMPORARY TABLE IM_ttGet AS
     SELECT LEFT(REPLACE(UUID(), '-', ''), 20) AS RowID, '' AS MRowID, r.SOMRowID, r.MPMRowID, r.MOMRowID, '' AS IXMRowID, r.RowID AS IRSRowID,
            r.SODRowID, r.ItemID, r.ColorID, r.SizeID, r.AbcID, r.LotID,
-           IF(IFNULL(IsLoad, 0), k.QtyUM1, r.QtyUM1 - IFNULL((SELECT SUM(n.QtyUM1) FROM IM_tblMoveItem n WHERE n.IRSRowID = r.RowID), 0)) AS QtyUM1,
-           IF(IFNULL(IsLoad, 0), k.QtyUM2, r.QtyUM2) AS QtyUM2, IF(IFNULL(IsLoad, 0), k.QtyUM3, r.QtyUM3) AS QtyUM3, CAST(0 AS DECIMAL(18,4)) AS CostAmt,
+           IF(k.dRowID IS NOT NULL, k.QtyUM1, r.QtyUM1 - IFNULL((SELECT SUM(n.QtyUM1) FROM IM_tblMoveItem n WHERE n.IRSRowID = r.RowID), 0)) AS QtyUM1,
+           IF(k.dRowID IS NOT NULL, k.QtyUM2, r.QtyUM2) AS QtyUM2, IF(k.dRowID IS NOT NULL, k.QtyUM3, r.QtyUM3) AS QtyUM3, CAST(0 AS DECIMAL(18,4)) AS CostAmt,
            r.RowID AS dRowID, e.DocumentID, r.StoreID AS StoreID1, '' AS StoreID2, r.LocalID AS LocalID1, '' AS LocalID2, '' AS IvmAcctID, FALSE AS IsFixed, FALSE AS IsScale,
            '' AS IdentityID, '' AS RdRowID, r.Remark1, r.Remark2, r.ViewF3ID, r.iRow
       FROM IM_tblRequireItem r JOIN GA_tblEntry e ON e.MRowID = r.MRowID
       LEFT JOIN CZ_tblItemList k ON k.SessionID = SessionID AND k.dRowID = r.RowID
-     WHERE (IFNULL(IsLoad, 0) AND k.dRowID IS NOT NULL)
+     WHERE (IFNULL(IsLoad, 0) AND (k.dRowID IS NOT NULL OR e.DocumentID = SessionID))
         OR (NOT IFNULL(IsLoad, 0) AND EXISTS (SELECT 1 FROM CZ_tblSelectedList s WHERE s.SessionID = SessionID AND s.MRowID = r.MRowID));
     CALL IM_spMoveItem_Out('FROM IM_ttGet q WHERE q.QtyUM1 > 0 OR ? = ''x''', '', ', q.dRowID, q.DocumentID');
     DROP TEMPORARY TABLE IF EXISTS IM_ttGet;
 END //
 
--- The lines of the identity labels scanned under SessionID (SS_frmIdentityRget: SS_tmpIdentity), out of the store each was scanned in.
+-- The lines of the identity labels scanned under SessionID (SS_frmIdentityRget: SS_tmpIdentity), out of the store each was scanned in,
+-- and of the scale (SS_tmpItemScale, weighed lines: IsScale; the item is the first part of ViewI3ID), out of the store weighed in.
 CREATE PROCEDURE IM_spMoveItem_GSS(IN SessionID VARCHAR(20), IN TransID VARCHAR(10))
 BEGIN
     DROP TEMPORARY TABLE IF EXISTS IM_ttGet;
@@ -293,6 +300,10 @@ BEGIN
            IF(s.IvmAcctID = '', IFNULL(c.IvmAcctID, ''), s.IvmAcctID), 1, s.IdentityID, s.RdRowID, ROW_NUMBER() OVER (ORDER BY s.CreatedDate, s.IdentityID)
       FROM SS_tmpIdentity s JOIN SS_tblIdentityList l ON l.IdentityID = s.IdentityID LEFT JOIN CL_tblItemList c ON c.ItemID = l.ItemID
      WHERE s.SessionID = SessionID;
+    INSERT INTO IM_ttGet (RowID, ItemID, AbcID, QtyUM1, QtyUM2, QtyUM3, StoreID1, LocalID1, IsScale, RdRowID, iRow)
+    SELECT LEFT(REPLACE(UUID(), '-', ''), 20), SUBSTRING_INDEX(s.ViewI3ID, '|', 1), s.AbcID, s.QtyUM1, s.QtyUM2, s.QtyUM3, s.StoreID, s.LocalID,
+           1, s.RdRowID, s.RowNo
+      FROM SS_tmpItemScale s WHERE s.SessionID = SessionID AND s.ViewI3ID <> '';
     CALL IM_spMoveItem_Out('FROM IM_ttGet q WHERE q.MRowID = ?', '', ', '''' AS RSID');
     DROP TEMPORARY TABLE IF EXISTS IM_ttGet;
 END //

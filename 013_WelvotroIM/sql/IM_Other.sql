@@ -213,7 +213,8 @@ BEGIN
     DEALLOCATE PREPARE IM_stmt;
 END //
 
--- Adds or changes an adjustment; its lines staged under SessionID become its stock lines (IsImp: in, else out).
+-- Adds or changes an adjustment; its delivery data staged under SessionID goes on it and its lines staged there become its stock
+-- lines (IsImp: in, else out).
 CREATE PROCEDURE IM_spAlter_Save(IN MRowID VARCHAR(20), IN DocumentID VARCHAR(50), IN DocumentDate DATE, IN EntryTime DATETIME,
     IN Memo1 VARCHAR(250), IN Memo2 VARCHAR(250), IN ObjectID VARCHAR(50), IN BranchID VARCHAR(10), IN TransID VARCHAR(10),
     IN IEModeID1 VARCHAR(50), IN IEModeID2 VARCHAR(50), IN SysID VARCHAR(20), IN iOffset TINYINT, IN iData TINYINT, IN iApp TINYINT,
@@ -233,6 +234,10 @@ BEGIN
            e.iData = IFNULL(iData, 1), e.iApp = IFNULL(iApp, 3), e.SysID = IFNULL(SysID, '')
      WHERE e.MRowID = vID;
     REPLACE INTO IM_tblAlter (MRowID, IEModeID1, IEModeID2, iOffset) VALUES (vID, IFNULL(IEModeID1, ''), IFNULL(IEModeID2, ''), IFNULL(iOffset, 0));
+    IF EXISTS (SELECT 1 FROM GA_tblEntryDev v WHERE v.SessionID = SessionID) THEN
+        DELETE v FROM GA_tblEntryDev v WHERE v.MRowID = vID AND v.SessionID = '';
+        UPDATE GA_tblEntryDev v SET v.MRowID = vID, v.SessionID = '' WHERE v.SessionID = SessionID;
+    END IF;
     IF EXISTS (SELECT 1 FROM IM_tmpAlterItem t WHERE t.SessionID = SessionID) THEN
         DELETE a FROM IM_tblAlterItem a JOIN IM_tblEntryItem i ON i.RowID = a.RowID WHERE i.MRowID = vID;
         DELETE i FROM IM_tblEntryItem i WHERE i.MRowID = vID;
@@ -317,20 +322,21 @@ BEGIN
     END IF;
 END //
 
--- The lines of the requisitions (TransRQ IS: out, IR: in) picked under SessionID, as adjustment lines.
+-- The lines of the requisitions (TransRQ IS: out, IR: in) picked under SessionID (or what is left of those of the one whose number
+-- was typed in the box, handed on as SessionID with IsLoad), as adjustment lines.
 CREATE PROCEDURE IM_spAlterItem_GRS(IN SessionID VARCHAR(20), IN TransRQ VARCHAR(10), IN IsLoad BOOLEAN)
 BEGIN
     DROP TEMPORARY TABLE IF EXISTS IM_ttAlt;
     CREATE TEMPORARY TABLE IM_ttAlt AS
     SELECT LEFT(REPLACE(UUID(), '-', ''), 20) AS RowID, '' AS MRowID, r.RowID AS IRSRowID, r.SOMRowID, r.ItemID, r.ColorID, r.SizeID, r.AbcID,
-           r.LotID, IF(IFNULL(IsLoad, 0), k.QtyUM1, r.QtyUM1 - IM_fnQtyRS(r.RowID)) AS QtyUM1, IF(IFNULL(IsLoad, 0), k.QtyUM2, r.QtyUM2) AS QtyUM2,
-           IF(IFNULL(IsLoad, 0), k.QtyUM3, r.QtyUM3) AS QtyUM3, CAST(0 AS DECIMAL(18,4)) AS CostAmt, r.StoreID, r.LocalID, '' AS IvmAcctID,
+           r.LotID, IF(k.dRowID IS NOT NULL, k.QtyUM1, r.QtyUM1 - IM_fnQtyRS(r.RowID)) AS QtyUM1, IF(k.dRowID IS NOT NULL, k.QtyUM2, r.QtyUM2) AS QtyUM2,
+           IF(k.dRowID IS NOT NULL, k.QtyUM3, r.QtyUM3) AS QtyUM3, CAST(0 AS DECIMAL(18,4)) AS CostAmt, r.StoreID, r.LocalID, '' AS IvmAcctID,
            '' AS OffAcctID, '' AS ProjID, '' AS JobID, '' AS CostID, r.MachineID, '' AS SpotID, '' AS IdentityID, '' AS RdRowID, r.Remark1,
            r.Remark2, CAST(1 AS DECIMAL(18,6)) AS AlloRatio, '1' AS OffsetID, FALSE AS IsScale, FALSE AS IsFixed, IFNULL(TransRQ, '') = 'IR' AS IsImp,
            r.iRow, r.RowID AS dRowID, e.DocumentID
       FROM IM_tblRequireItem r JOIN GA_tblEntry e ON e.MRowID = r.MRowID
       LEFT JOIN CZ_tblItemList k ON k.SessionID = SessionID AND k.dRowID = r.RowID
-     WHERE (IFNULL(IsLoad, 0) AND k.dRowID IS NOT NULL)
+     WHERE (IFNULL(IsLoad, 0) AND (k.dRowID IS NOT NULL OR e.DocumentID = SessionID))
         OR (NOT IFNULL(IsLoad, 0) AND EXISTS (SELECT 1 FROM CZ_tblSelectedList s WHERE s.SessionID = SessionID AND s.MRowID = r.MRowID));
     CALL IM_spAlterItem_Out('FROM (SELECT t.*, t.dRowID AS x FROM IM_ttAlt t WHERE t.QtyUM1 > 0 OR ? = ''x'') q', '');
     DROP TEMPORARY TABLE IF EXISTS IM_ttAlt;
@@ -616,22 +622,23 @@ BEGIN
     END IF;
 END //
 
--- The lines of the vouchers of TransIV of BranchID (IsLoad: the lines ticked under SessionID in CZ_tblItemList), less what other
--- confirmations took, as confirmation lines.
+-- The lines of the vouchers of TransIV of BranchID (IsLoad: the lines ticked under SessionID in CZ_tblItemList, or those of the
+-- voucher whose number was typed in the box, handed on as SessionID), less what other confirmations took, as confirmation lines.
 CREATE PROCEDURE IM_spConfirmItem_Get(IN SessionID VARCHAR(20), IN TransID VARCHAR(10), IN TransIV VARCHAR(10), IN BranchID VARCHAR(10),
     IN StoreID VARCHAR(50), IN IsLoad BOOLEAN)
 BEGIN
     DROP TEMPORARY TABLE IF EXISTS IM_ttCfm;
     CREATE TEMPORARY TABLE IM_ttCfm AS
     SELECT LEFT(REPLACE(UUID(), '-', ''), 20) AS RowID, i.MRowID AS IVmRowID, i.RowID AS IVDRowID, '' AS ViewI3ID, i.AbcID, i.LotID,
-           IF(IFNULL(IsLoad, 0), k.QtyUM1, i.QtyUM1 - IFNULL((SELECT SUM(f.QtyUM1) FROM IM_tblConfirmItem f WHERE f.IVDRowID = i.RowID), 0)) AS QtyUM1,
-           IF(IFNULL(IsLoad, 0), k.QtyUM2, i.QtyUM2) AS QtyUM2, IF(IFNULL(IsLoad, 0), k.QtyUM3, i.QtyUM3) AS QtyUM3,
+           IF(k.dRowID IS NOT NULL, k.QtyUM1, i.QtyUM1 - IFNULL((SELECT SUM(f.QtyUM1) FROM IM_tblConfirmItem f WHERE f.IVDRowID = i.RowID), 0)) AS QtyUM1,
+           IF(k.dRowID IS NOT NULL, k.QtyUM2, i.QtyUM2) AS QtyUM2, IF(k.dRowID IS NOT NULL, k.QtyUM3, i.QtyUM3) AS QtyUM3,
            IF(i.QtyUM1 = 0, 0, i.CostAmt / i.QtyUM1) AS CostUM1, IF(i.QtyUM2 = 0, 0, i.CostAmt / i.QtyUM2) AS CostUM2, i.CostAmt, i.StoreID,
            i.LocalID, i.IvmAcctID, i.Remark1, i.Remark2, i.IsFixed, i.iRow
       FROM IM_tblEntryItem i
       LEFT JOIN CZ_tblItemList k ON k.SessionID = SessionID AND k.dRowID = i.RowID
      WHERE (IFNULL(StoreID, '') = '' OR i.StoreID = StoreID)
-       AND ((IFNULL(IsLoad, 0) AND k.dRowID IS NOT NULL)
+       AND ((IFNULL(IsLoad, 0) AND (k.dRowID IS NOT NULL OR EXISTS (SELECT 1 FROM GA_tblEntry e WHERE e.MRowID = i.MRowID AND e.DocumentID = SessionID
+                                                                       AND e.TransID = TransIV)))
         OR (NOT IFNULL(IsLoad, 0) AND EXISTS (SELECT 1 FROM GA_tblEntry e WHERE e.MRowID = i.MRowID AND e.TransID = TransIV
                                                  AND (IFNULL(BranchID, '') = '' OR e.BranchID = BranchID))));
     CALL IM_spConfirmItem_Out('FROM IM_ttCfm q WHERE q.QtyUM1 > 0 OR ? = ''x''', '');

@@ -220,21 +220,38 @@ BEGIN
     DROP TEMPORARY TABLE IF EXISTS IM_ttReq;
 END //
 
+-- The end of the pickers' listers, their lines listed in IM_ttPick: IsLoad 0, the list; IsLoad 1, the lines ticked under SessionID as
+-- new lines (Kind as Pick's; '' IE's and II's lines). A number typed in the box comes as SessionID with IsLoad 1: the lister listed
+-- the document of that number and ticked its lines under it, which are cleared here once taken.
+CREATE PROCEDURE IM_spRequireItem_Ticked(IN SessionID VARCHAR(20), IN Kind VARCHAR(2), IN IsLoad BOOLEAN)
+BEGIN
+    IF NOT IFNULL(IsLoad, 0) THEN SELECT p.* FROM IM_ttPick p;
+    ELSEIF Kind = '' THEN CALL IM_spInsideItem_Pick(SessionID, 1);
+    ELSE CALL IM_spRequireItem_Pick(SessionID, Kind);
+    END IF;
+    DELETE k FROM CZ_tblItemList k WHERE k.SessionID = SessionID AND EXISTS (SELECT 1 FROM IM_ttPick p WHERE p.DocumentID = SessionID);
+    DROP TEMPORARY TABLE IF EXISTS IM_ttPick;
+END //
+
 -- The sales-order pickers' lines: IsLoad 0, those of the orders ticked (as IE's and II's picker lists them); IsLoad 1, those kept.
 CREATE PROCEDURE IM_spRequireItem_SSI(IN SessionID VARCHAR(20), IN TransID VARCHAR(10), IN IsLoad BOOLEAN)
-BEGIN IF IFNULL(IsLoad, 0) THEN CALL IM_spRequireItem_Pick(SessionID, 'SO'); ELSE CALL IM_spInsideItem_GSO(SessionID, TransID, 0); END IF; END //
+BEGIN CALL IM_spInsideItem_GSO(SessionID, TransID, IsLoad); END //
 CREATE PROCEDURE IM_spRequireItem_RST(IN SessionID VARCHAR(20), IN TransID VARCHAR(10), IN IsLoad BOOLEAN)
-BEGIN IF IFNULL(IsLoad, 0) THEN CALL IM_spRequireItem_Pick(SessionID, 'SO'); ELSE CALL IM_spInsideItem_GSO(SessionID, TransID, 0); END IF; END //
--- The purchase-order pickers' lines (IsLoad 0): those of the orders ticked under SessionID (mRowID, dRowID: order and line); IsLoad 1: those kept.
+BEGIN CALL IM_spInsideItem_GSO(SessionID, TransID, IsLoad); END //
+-- The purchase-order pickers' lines (IsLoad 0): those of the orders ticked under SessionID (mRowID, dRowID: order and line); IsLoad 1: those
+-- kept (a number typed in the box: every line of that order, as IM_spInsideItem_GSO).
 CREATE PROCEDURE IM_spRequireItem_GPO(IN SessionID VARCHAR(20), IN IsLoad BOOLEAN)
 BEGIN
-    IF IFNULL(IsLoad, 0) THEN CALL IM_spRequireItem_Pick(SessionID, 'PO');
-    ELSE
+    DROP TEMPORARY TABLE IF EXISTS IM_ttPick;
+    CREATE TEMPORARY TABLE IM_ttPick AS
         SELECT d.MRowID AS mRowID, d.RowID AS dRowID, o.OrderID AS DocumentID, d.SOMRowID, d.SODRowID, d.ItemID, IFNULL(c.ItemName1, '') AS ItemName1,
                d.ColorID, d.SizeID, d.AbcID, d.StoreID, IFNULL(c.UMID1, '') AS UMID1, IFNULL(c.UMID2, '') AS UMID2, d.QtyUM1, d.QtyUM2, d.QtyUM3
           FROM PM_tblOrderItem d JOIN PM_tblOrder o ON o.MRowID = d.MRowID LEFT JOIN CL_tblItemList c ON c.ItemID = d.ItemID
-         WHERE EXISTS (SELECT 1 FROM CZ_tblSelectedList s WHERE s.SessionID = SessionID AND s.MRowID = d.MRowID);
-    END IF;
+         WHERE EXISTS (SELECT 1 FROM CZ_tblSelectedList s WHERE s.SessionID = SessionID AND s.MRowID = d.MRowID) OR o.OrderID = SessionID;
+    INSERT INTO CZ_tblItemList (SessionID, mRowID, dRowID, SOMRowID, SODRowID, ItemID, ColorID, SizeID, AbcID, StoreID, QtyUM1, QtyUM2, QtyUM3)
+    SELECT SessionID, p.mRowID, p.dRowID, p.SOMRowID, p.SODRowID, p.ItemID, p.ColorID, p.SizeID, p.AbcID, p.StoreID, p.QtyUM1, p.QtyUM2, p.QtyUM3
+      FROM IM_ttPick p WHERE IFNULL(IsLoad, 0) AND p.DocumentID = SessionID;
+    CALL IM_spRequireItem_Ticked(SessionID, 'PO', IsLoad);
 END //
 CREATE PROCEDURE IM_spRequireItem_RPI(IN SessionID VARCHAR(20), IN TransID VARCHAR(10), IN IsLoad BOOLEAN)
 BEGIN CALL IM_spRequireItem_GPO(SessionID, IsLoad); END //
@@ -242,11 +259,12 @@ CREATE PROCEDURE IM_spRequireItem_SPT(IN SessionID VARCHAR(20), IN TransID VARCH
 BEGIN CALL IM_spRequireItem_GPO(SessionID, IsLoad); END //
 -- The production and outsourcing orders' lines (IsLoad 0), of the orders ticked under SessionID, as MM's screens write them: Kind ME
 -- the materials to issue (MM_tblOrderM), MI what each order holds of a material (issued, less taken back and used by its receipts),
--- MF the products (MM_tblOrderF, no scrap). IsLoad 1: those kept.
+-- MF the products (MM_tblOrderF, no scrap). IsLoad 1: those kept (a number typed in the box: every line of that order, as
+-- IM_spInsideItem_GSO).
 CREATE PROCEDURE IM_spRequireItem_GMO(IN SessionID VARCHAR(20), IN Kind VARCHAR(2), IN IsLoad BOOLEAN)
 BEGIN
-    IF IFNULL(IsLoad, 0) THEN CALL IM_spRequireItem_Pick(SessionID, 'MO');
-    ELSE
+    DROP TEMPORARY TABLE IF EXISTS IM_ttPick;
+    CREATE TEMPORARY TABLE IM_ttPick AS
         SELECT q.mRowID, q.SODRowID AS dRowID, o.OrderID AS DocumentID, q.SOMRowID, q.MPMRowID, q.SODRowID, q.ItemID,
                IFNULL(c.ItemName1, '') AS ItemName1, q.ColorID, q.SizeID, q.AbcID, q.StoreID, IFNULL(c.UMID1, '') AS UMID1,
                IFNULL(c.UMID2, '') AS UMID2, q.QtyUM1, IF(Kind = 'MI', CAST(q.QtyUM1 * IFNULL(NULLIF(c.Factor1, 0), 1) AS DECIMAL(18,4)), q.QtyUM2) AS QtyUM2,
@@ -262,12 +280,16 @@ BEGIN
                        SUM(b.QtyUM1) - (SELECT IFNULL(SUM(u.QtyUM1), 0) FROM MM_tblProductM u WHERE u.MOMRowID = b.MOMRowID
                                            AND u.MItemID = b.ItemID AND u.MColorID = b.ColorID AND u.MSizeID = b.SizeID), 0, 0
                   FROM MM_vwMoveBal b
-                 WHERE Kind = 'MI' AND b.MOMRowID IN (SELECT s.MRowID FROM CZ_tblSelectedList s WHERE s.SessionID = SessionID)
+                 WHERE Kind = 'MI' AND b.MOMRowID IN (SELECT s.MRowID FROM CZ_tblSelectedList s WHERE s.SessionID = SessionID
+                                                       UNION SELECT x.MRowID FROM MM_tblOrder x WHERE x.OrderID = SessionID)
                  GROUP BY b.MOMRowID, b.ItemID, b.ColorID, b.SizeID) q
           JOIN MM_tblOrder o ON o.MRowID = q.mRowID LEFT JOIN CL_tblItemList c ON c.ItemID = q.ItemID
-         WHERE q.QtyUM1 > 0 AND q.mRowID IN (SELECT s.MRowID FROM CZ_tblSelectedList s WHERE s.SessionID = SessionID)
+         WHERE q.QtyUM1 > 0 AND (q.mRowID IN (SELECT s.MRowID FROM CZ_tblSelectedList s WHERE s.SessionID = SessionID) OR o.OrderID = SessionID)
          ORDER BY o.OrderID, q.iRow, q.ItemID;
-    END IF;
+    INSERT INTO CZ_tblItemList (SessionID, mRowID, dRowID, SOMRowID, MPMRowID, SODRowID, ItemID, ColorID, SizeID, AbcID, StoreID, QtyUM1, QtyUM2, QtyUM3)
+    SELECT SessionID, p.mRowID, p.dRowID, p.SOMRowID, p.MPMRowID, p.SODRowID, p.ItemID, p.ColorID, p.SizeID, p.AbcID, p.StoreID, p.QtyUM1, p.QtyUM2, p.QtyUM3
+      FROM IM_ttPick p WHERE IFNULL(IsLoad, 0) AND p.DocumentID = SessionID;
+    CALL IM_spRequireItem_Ticked(SessionID, 'MO', IsLoad);
 END //
 CREATE PROCEDURE IM_spRequireItem_SME(IN SessionID VARCHAR(20), IN TransID VARCHAR(10), IN TransRQ VARCHAR(10), IN IsLoad BOOLEAN)
 BEGIN CALL IM_spRequireItem_GMO(SessionID, 'ME', IsLoad); END //
@@ -295,19 +317,22 @@ BEGIN
     DROP TEMPORARY TABLE IF EXISTS IM_ttReq;
 END //
 -- The equipment orders' part lines (EM_tblDocItem of EO, as EM's result takes them) of the orders ticked under SessionID (IsLoad 0);
--- IsLoad 1: those kept.
+-- IsLoad 1: those kept (a number typed in the box: every line of that order, as IM_spInsideItem_GSO).
 CREATE PROCEDURE IM_spRequireItem_SEO(IN SessionID VARCHAR(20), IN TransID VARCHAR(10), IN IsLoad BOOLEAN)
 BEGIN
-    IF IFNULL(IsLoad, 0) THEN CALL IM_spRequireItem_Pick(SessionID, 'EO');
-    ELSE
+    DROP TEMPORARY TABLE IF EXISTS IM_ttPick;
+    CREATE TEMPORARY TABLE IM_ttPick AS
         SELECT i.MRowID AS mRowID, '' AS dRowID, o.OrderID AS DocumentID, i.ItemID, IFNULL(c.ItemName1, '') AS ItemName1, i.ColorID, i.SizeID,
                '' AS AbcID, IFNULL(c.StoreID, '') AS StoreID, IFNULL(c.UMID1, '') AS UMID1, IFNULL(c.UMID2, '') AS UMID2, i.QtyUM1,
                CAST(i.QtyUM1 * IFNULL(NULLIF(c.Factor1, 0), 1) AS DECIMAL(18,4)) AS QtyUM2, CAST(0 AS DECIMAL(18,4)) AS QtyUM3
           FROM EM_tblDocItem i JOIN EM_tblOrder o ON o.MRowID = i.MRowID LEFT JOIN CL_tblItemList c ON c.ItemID = i.ItemID
          WHERE i.Kind = 'EO' AND i.SessionID = '' AND i.ItemID <> ''
-           AND i.MRowID IN (SELECT s.MRowID FROM CZ_tblSelectedList s WHERE s.SessionID = SessionID)
+           AND (i.MRowID IN (SELECT s.MRowID FROM CZ_tblSelectedList s WHERE s.SessionID = SessionID) OR o.OrderID = SessionID)
          ORDER BY o.OrderID, i.iRow, i.RowID;
-    END IF;
+    INSERT INTO CZ_tblItemList (SessionID, mRowID, dRowID, ItemID, ColorID, SizeID, AbcID, StoreID, QtyUM1, QtyUM2, QtyUM3)
+    SELECT SessionID, p.mRowID, p.dRowID, p.ItemID, p.ColorID, p.SizeID, p.AbcID, p.StoreID, p.QtyUM1, p.QtyUM2, p.QtyUM3
+      FROM IM_ttPick p WHERE IFNULL(IsLoad, 0) AND p.DocumentID = SessionID;
+    CALL IM_spRequireItem_Ticked(SessionID, 'EO', IsLoad);
 END //
 CREATE PROCEDURE IM_spRequireItem_OSS(IN SessionID VARCHAR(20), IN TransID VARCHAR(10), IN IsLoad BOOLEAN)
 BEGIN CALL IM_spRequireItem_GPO(SessionID, IsLoad); END //

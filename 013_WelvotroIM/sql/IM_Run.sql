@@ -280,20 +280,21 @@ BEGIN
     DROP TEMPORARY TABLE IF EXISTS IM_ttLines2;
 END //
 
--- The lines of the requisitions (IS for IE, IR for II) picked under SessionID, less what vouchers carried out, as voucher lines.
+-- The lines of the requisitions (IS for IE, IR for II) picked under SessionID (or of the one whose number was typed in the box,
+-- handed on as SessionID with IsLoad), less what vouchers carried out, as voucher lines.
 CREATE PROCEDURE IM_spInsideItem_GRS(IN SessionID VARCHAR(20), IN TransIV VARCHAR(10), IN IsLoad BOOLEAN)
 BEGIN
     DROP TEMPORARY TABLE IF EXISTS IM_ttLines2;
     CREATE TEMPORARY TABLE IM_ttLines2 AS
     SELECT LEFT(REPLACE(UUID(), '-', ''), 20) AS RowID, '' AS MRowID, r.SOMRowID, r.MPMRowID, r.MOMRowID, r.EOMRowID, r.RowID AS IRSRowID,
            r.SODRowID, r.ItemID, r.ColorID, r.SizeID, r.AbcID, r.LotID,
-           IF(IFNULL(IsLoad, 0), k.QtyUM1, r.QtyUM1 - IM_fnQtyRS(r.RowID)) AS QtyUM1, IF(IFNULL(IsLoad, 0), k.QtyUM2, r.QtyUM2) AS QtyUM2,
-           IF(IFNULL(IsLoad, 0), k.QtyUM3, r.QtyUM3) AS QtyUM3, CAST(0 AS DECIMAL(18,4)) AS CostAmt, r.StoreID, r.LocalID, '' AS IvmAcctID,
+           IF(k.dRowID IS NOT NULL, k.QtyUM1, r.QtyUM1 - IM_fnQtyRS(r.RowID)) AS QtyUM1, IF(k.dRowID IS NOT NULL, k.QtyUM2, r.QtyUM2) AS QtyUM2,
+           IF(k.dRowID IS NOT NULL, k.QtyUM3, r.QtyUM3) AS QtyUM3, CAST(0 AS DECIMAL(18,4)) AS CostAmt, r.StoreID, r.LocalID, '' AS IvmAcctID,
            '' AS OffAcctID, '' AS ProjID, '' AS JobID, '' AS CostID, r.MachineID, '' AS SpotID, r.Remark1, r.Remark2, FALSE AS IsFixed,
            FALSE AS IsImp, FALSE AS IsScale, '' AS IdentityID, '' AS RdRowID, r.ViewF3ID, r.iRow, r.RowID AS dRowID, e.DocumentID
       FROM IM_tblRequireItem r JOIN GA_tblEntry e ON e.MRowID = r.MRowID
       LEFT JOIN CZ_tblItemList k ON k.SessionID = SessionID AND k.dRowID = r.RowID
-     WHERE (IFNULL(IsLoad, 0) AND k.dRowID IS NOT NULL)
+     WHERE (IFNULL(IsLoad, 0) AND (k.dRowID IS NOT NULL OR e.DocumentID = SessionID))
         OR (NOT IFNULL(IsLoad, 0) AND EXISTS (SELECT 1 FROM CZ_tblSelectedList s WHERE s.SessionID = SessionID AND s.MRowID = r.MRowID));
     DELETE q FROM IM_ttLines2 q WHERE q.QtyUM1 <= 0;
     CALL IM_spInsideItem_Out();
@@ -313,16 +314,21 @@ BEGIN
     CALL IM_spInsideItem_Out();
 END //
 
--- The picker's lines (IsLoad 0): those of the orders ticked under SessionID (mRowID, dRowID: order and line); IsLoad 1: those it kept.
+-- The picker's lines (IsLoad 0): those of the orders ticked under SessionID (mRowID, dRowID: order and line); IsLoad 1: those it kept,
+-- as a requisition's lines for TransIV IS or IR, else as a voucher's. A number typed in the box comes as SessionID with IsLoad 1: every
+-- line of the order of that number is ticked (IM_spRequireItem_Ticked clears them after).
 CREATE PROCEDURE IM_spInsideItem_GSO(IN SessionID VARCHAR(20), IN TransIV VARCHAR(10), IN IsLoad BOOLEAN)
 BEGIN
-    IF IFNULL(IsLoad, 0) THEN CALL IM_spInsideItem_Pick(SessionID, 1);
-    ELSE
+    DROP TEMPORARY TABLE IF EXISTS IM_ttPick;
+    CREATE TEMPORARY TABLE IM_ttPick AS
         SELECT d.MRowID AS mRowID, d.RowID AS dRowID, o.OrderID AS DocumentID, d.ItemID, IFNULL(c.ItemName1, '') AS ItemName1, d.ColorID,
                d.SizeID, d.AbcID, d.StoreID, IFNULL(c.UMID1, '') AS UMID1, IFNULL(c.UMID2, '') AS UMID2, d.QtyUM1, d.QtyUM2, d.QtyUM3
           FROM SM_tblOrderItem d JOIN SM_tblOrder o ON o.MRowID = d.MRowID LEFT JOIN CL_tblItemList c ON c.ItemID = d.ItemID
-         WHERE EXISTS (SELECT 1 FROM CZ_tblSelectedList s WHERE s.SessionID = SessionID AND s.MRowID = d.MRowID);
-    END IF;
+         WHERE EXISTS (SELECT 1 FROM CZ_tblSelectedList s WHERE s.SessionID = SessionID AND s.MRowID = d.MRowID) OR o.OrderID = SessionID;
+    INSERT INTO CZ_tblItemList (SessionID, mRowID, dRowID, ItemID, ColorID, SizeID, AbcID, StoreID, QtyUM1, QtyUM2, QtyUM3)
+    SELECT SessionID, p.mRowID, p.dRowID, p.ItemID, p.ColorID, p.SizeID, p.AbcID, p.StoreID, p.QtyUM1, p.QtyUM2, p.QtyUM3
+      FROM IM_ttPick p WHERE IFNULL(IsLoad, 0) AND p.DocumentID = SessionID;
+    CALL IM_spRequireItem_Ticked(SessionID, IF(TransIV IN ('IS', 'IR'), 'SO', ''), IsLoad);
 END //
 
 -- The BOM picker of an issue (IE): IsLoad 0, the lines of the internal receipts (II) ticked under SessionID, each with its receipt's
