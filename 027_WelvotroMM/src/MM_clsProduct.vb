@@ -440,7 +440,7 @@ Public Class MM_clsProduct
 
         With ListPosition()
             .Item("ObjectID") = _iRow("ObjectID")
-            .Item("StageID") = _iRow("StageID")
+            If Not _iRow("StageID").Equals("") Then .Item("StageID") = _iRow("StageID")
             .Item("IsWrap") = _iRow("IsWrap")
             .Item("DevShipper") = _iRow("DevShipper")
             .Item("DevReceiver") = _iRow("DevReceiver")
