@@ -1703,4 +1703,46 @@ Public Class MMTests
             Exec("DELETE FROM MM_tblOrder WHERE MRowID = 'T38O66'")
         End Try
     End Sub
+
+    ' MP's sales order picker (the order box of its tools) lists the branch's approved, open sales order, and the plan takes the
+    ' order's line picked.
+    <Fact>
+    Public Sub MasterPlan_SalesOrderPickerListsTheApprovedOpenOrderAndTakesItsLine()
+        Items()
+        Exec("REPLACE INTO SM_tblOrder (MRowID, OrderID, OrderDate, BranchID, iApp, iClosed) VALUES ('T38SA', 'T38SO-A', CURDATE(), '" & JS_BranchID & "', 3, 0)")
+        Exec("REPLACE INTO SM_tblOrderItem (RowID, MRowID, ItemID, ColorID, SizeID, QtyUM1, DevDate) VALUES ('T38SA1', 'T38SA', '" & Product & "', '', '', 25, CURDATE())")
+        Dim screen = Session.Open("MP")
+        Session.Press(Session.Find(Of Control)(screen, "JS_ActionBar1"), "btnAdd")
+        Dim box = Session.Find(Of DevExpress.XtraEditors.ButtonEdit)(screen, "txtSOID")
+        OnDialog(Of MM.MM_frmMasterGSO)(Sub() box.PerformClick(box.Properties.Buttons(0)),
+                                        Sub(f)
+                                            Dim orders = Session.Find(Of GridView)(f, "dgvList")
+                                            orders.SelectRow(Enumerable.Range(0, orders.RowCount).Single(Function(i) CStr(orders.GetRowCellValue(i, "OrderID")) = "T38SO-A"))
+                                            Session.Press(f, "btnGrid")
+                                            Session.Find(Of GridView)(f, "dgvItem").SelectRow(0)
+                                            Session.Press(f, "btnPivot")
+                                        End Sub)
+        Dim lines = Session.Find(Of GridView)(screen, "dgvItemR")
+        Assert.Equal("T38SO-A " & Product & " 25", box.Text & " " & lines.GetRowCellValue(0, "ItemID") & " " & CDec(lines.GetRowCellValue(0, "QtyUM1")).ToString("0"))
+    End Sub
+
+    ' OF from receive requisition T38RQ-1, 10 of the product on the vendor's order T8OO-1 (CAI at 90): the line takes the order
+    ' line's unit and price, and Lưu saves its amount.
+    <Fact>
+    Public Sub OutsourcedReceipt_FromARequisitionSavesTheOrdersUnitAndPrice()
+        Dim screen = OMTests.ProductDoc("OF", 1, "T38OF-1", Nothing, False)
+        Exec("REPLACE INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, BranchID, TransID, iApp) VALUES ('T38RQ', 'T38RQ-1', CURDATE(), '" & JS_BranchID & "', 'IR', 3)")
+        Exec("REPLACE INTO IM_tblRequireItem (RowID, MRowID, MOMRowID, ItemID, QtyUM1, StoreID) VALUES ('T38RQ1', 'T38RQ', 'T8OO1', 'T8OF', 10, 'T8OK')")
+        Session.Enter(screen, "txtIRID", "T38RQ-1")
+        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Session.Find(Of Control)(screen, "btnIRID"), {EventArgs.Empty})
+        Dim lines = Session.Find(Of GridView)(screen, "dgvItemF")
+        For Each v In {"VatID=T8V10", "IvmAcctID=T8K5", "OffAcctID=T8K8"}
+            lines.SetRowCellValue(0, v.Split("="c)(0), v.Split("="c)(1))
+        Next
+        OMTests.Materials(screen)
+        Using Session.Answer(DialogResult.Cancel)
+            Session.Press(screen, "btnSave")
+        End Using
+        Assert.Equal({"CAI 10 90 900"}, Rows("SELECT CONCAT(f.UMID, ' ', ROUND(f.QtyUM), ' ', ROUND(f.CostOM), ' ', ROUND(f.AmtBefVat)) FROM GA_tblEntry e JOIN MM_tblProductF f ON f.MRowID = e.MRowID WHERE e.DocumentID = 'T38OF-1'"))
+    End Sub
 End Class

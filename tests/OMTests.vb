@@ -515,7 +515,7 @@ Public Class OMTests
 
     ' A new receipt (OF) or return (OT) numbered id of the vendor's order T8OO-1 (40 of it received by T8OF-1), its header filled as
     ' its save asks, the order's lines loaded from the tools; the product's norm takes 2 of the fabric a piece.
-    Private Shared Function ProductDoc(code As String, mode As Integer, id As String, Optional more As String = Nothing, Optional pull As Boolean = True) As Form
+    Friend Shared Function ProductDoc(code As String, mode As Integer, id As String, Optional more As String = Nothing, Optional pull As Boolean = True) As Form
         Clear()
         Receipt()
         If more IsNot Nothing Then Exec(more)
@@ -558,7 +558,7 @@ Public Class OMTests
     End Sub
 
     ' The materials of the product lines worked out from the norm (the header button), from the vendor's store.
-    Private Shared Sub Materials(screen As Form)
+    Friend Shared Sub Materials(screen As Form)
         Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabDetail")
         tabs.GetType().GetMethod("RaiseHeaderButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(tabs, {tabs.CustomHeaderButtons(1)})
         Dim materials = Session.Find(Of GridView)(screen, "dgvItemM")

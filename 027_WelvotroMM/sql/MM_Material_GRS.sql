@@ -64,12 +64,16 @@ BEGIN
         CALL MM_spRequire_Out(SessionID, 0);
     ELSE
         DELETE t FROM MM_tmpProductF t WHERE t.SessionID = SessionID;
+        -- Unit, QtyUM and price: the product line of the order the line names (as MM_spProductF_GMO), else the item's first unit.
         INSERT INTO MM_tmpProductF (SessionID, RowID, MRowID, SOMRowID, MPMRowID, MOMRowID, IRSRowID, SODRowID, FItemID, FColorID, FSizeID, AbcID,
-               LotID, QtyUM1, QtyUM2, StoreID, IvmAcctID, ViewF3ID, iRow)
+               LotID, QtyUM1, QtyUM2, UMID, QtyUM, CostOM, StoreID, IvmAcctID, ViewF3ID, iRow)
         SELECT SessionID, LEFT(REPLACE(UUID(), '-', ''), 20), '', g.SOMRowID, g.MPMRowID, g.MOMRowID, g.IRSRowID, g.SODRowID, g.ItemID, g.ColorID,
                g.SizeID, g.AbcID, g.LotID, g.QtyUM1, CAST(g.QtyUM1 * IFNULL(NULLIF(c.Factor1, 0), 1) AS DECIMAL(18,4)),
+               IFNULL(f.UMID, IFNULL(c.UMID1, '')), CAST(g.QtyUM1 * IF(IFNULL(f.QtyUM1, 0) = 0, 1, f.QtyUM / f.QtyUM1) AS DECIMAL(18,4)), IFNULL(f.CostOM, 0),
                IF(g.StoreID = '', IFNULL(c.StoreID, ''), g.StoreID), IFNULL(c.IvmAcctID, ''), g.ViewM3ID, ROW_NUMBER() OVER (ORDER BY g.RSID, g.iRow)
           FROM MM_tmpGetRS g LEFT JOIN CL_tblItemList c ON c.ItemID = g.ItemID
+          LEFT JOIN MM_tblOrderF f ON f.RowID = (SELECT x.RowID FROM MM_tblOrderF x WHERE x.MRowID = g.MOMRowID AND x.FItemID = g.ItemID
+                                                   AND x.FColorID = g.ColorID AND x.FSizeID = g.SizeID AND x.IsScrap = 0 ORDER BY x.iRow LIMIT 1)
          WHERE g.QtyUM1 > 0;
         DROP TEMPORARY TABLE IF EXISTS MM_tmpGetRS;
         CALL MM_spProductF_Load(SessionID, TRUE);

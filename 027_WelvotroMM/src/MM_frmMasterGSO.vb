@@ -36,8 +36,8 @@ Public Class MM_frmMasterGSO
         With JS_FindBar1
             .IsLockNoneFind = False
             .FindDefaultAdd(New JS_Find With {.DataField = "BranchID", .DataFunc = "Like", .DataValue = JS_Common.JS_BranchID})
-            ' Approved, open documents only.
-            .Except = "((M.iApp>=3) AND (M.iClosed=0))"
+            ' Approved, open documents only: SM_spOrder_Find names its rows S, SM_spMaster_Find M.
+            .Except = If(TransID1 = "SM", "((M.iApp>=3) AND (M.iClosed=0))", "((S.iApp>=3) AND (S.iClosed=0))")
             .FindLoad(TransID1)
             .Find()
         End With
@@ -85,7 +85,7 @@ Public Class MM_frmMasterGSO
                 If c.ColumnName = "SessionID" OrElse Not Row.Table.Columns.Contains(c.ColumnName) Then Continue For
                 If Not IsDBNull(Row.Item(c.ColumnName)) Then DtR.Item(c) = Row.Item(c.ColumnName)
             Next
-            MenuAllow.EntryID = JS_Funs.JS_IsNull(Row.Item(If(TransID1 = "SM", "MasterID", "OrderID")), "")
+            MenuAllow.EntryID = JS_Funs.JS_IsNull(Row.Item(If(TransID1 = "SM", "MasterID", "SOID")), "")
         Next
         Return ItemList.DataSave()
     End Function
