@@ -185,7 +185,7 @@ Public Class PMTests
     End Sub
 
     ' The invoice (PV) takes a receipt's lines and vendor by its number, at the receipt's prices, and saves them; the receipt is then
-    ' invoiced, and the invoice comes back on reopening with its total.
+    ' invoiced, and the invoice comes back on reopening with its total and the weight typed on its delivery page.
     <Fact>
     Public Sub Invoice_TakesAReceiptsLinesAndSavesThem()
         Clear()
@@ -197,7 +197,7 @@ Public Class PMTests
         Session.Enter(screen, "txtPIID", number)
         Dim pick = Session.Find(Of Control)(screen, "txtPIID")
         GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(pick, {New KeyEventArgs(Keys.Enter)})
-        For Each value In {"slkStaffID=" & Vendor, "cmbPaymentID=T9MT", "txtMemo1=Hóa đơn thử", "cmbDebtAcctID=331", "cmbVatAcctID=1331"}
+        For Each value In {"slkStaffID=" & Vendor, "cmbPaymentID=T9MT", "txtMemo1=Hóa đơn thử", "cmbDebtAcctID=331", "cmbVatAcctID=1331", "txtDevWeigh=1250 KG"}
             Session.Enter(screen, value.Split("="c)(0), value.Split("="c)(1))
         Next
         Assert.Equal(1, Session.Find(Of GridView)(screen, "dgvItem").RowCount)
@@ -214,6 +214,7 @@ Public Class PMTests
         ' Printed, its journal voucher (GJ1) shows its lines under its number: the vendor's credit, set here as its posting writes it.
         Exec("REPLACE INTO GA_tblEntryDetail (RowID, MRowID, AccountID, Credit, Remark1) VALUES ('T9MPVJ', '" & invoice & "', '331', 100000, 'Hóa đơn thử')")
         PMTests.Pick(reopened, "MRowID", invoice)
+        Assert.Equal("1250 KG", Session.Find(Of Control)(reopened, "txtDevWeigh").Text)
         Session.Press(reopened, "btnPrint")
         Assert.Contains(Rows("SELECT DocumentID FROM GA_tblEntry WHERE MRowID = '" & invoice & "'")(0) & " " & Today.ToString("d") & " 331 Phải trả người bán Hóa đơn thử", Preview(reopened, "GJ1"))
     End Sub

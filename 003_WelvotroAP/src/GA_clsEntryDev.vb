@@ -88,8 +88,8 @@ Public Class GA_clsEntryDev
     End Sub
 
     ''' <summary>
-    ''' Saves the delivery, invoice and customs fields under SessionID and MRowID. DevWeigh and
-    ''' TransID are not sent here; the weight goes through EntryDev_Set.
+    ''' Saves the delivery, invoice and customs fields under SessionID and MRowID. TransID is not
+    ''' sent here.
     ''' </summary>
     Public Function DevSave() As Boolean
 
@@ -112,6 +112,7 @@ Public Class GA_clsEntryDev
             .SqlParaAdd("@DevTruck", DevTruck)
             .SqlParaAdd("@DevAddr", DevAddr)
             .SqlParaAdd("@DevTel", DevTel)
+            .SqlParaAdd("@DevWeigh", DevWeigh)
             .SqlParaAdd("@DevMobile", DevMobile)
             .SqlParaAdd("@DevRemark", DevRemark)
 

@@ -310,7 +310,7 @@ CREATE PROCEDURE GA_spEntryDev_Save1(IN SessionID VARCHAR(20), IN MRowID VARCHAR
     IN InvSeri VARCHAR(50), IN InvNo VARCHAR(250), IN InvDate DATE, IN InvName VARCHAR(250), IN InvAddr VARCHAR(500),
     IN InvCode VARCHAR(50), IN InvIDNo VARCHAR(50), IN InvBuyer VARCHAR(250), IN InvMode VARCHAR(50), IN InvRemark VARCHAR(500),
     IN CusNo VARCHAR(50), IN CusDate DATE, IN CusNationID VARCHAR(50), IN CusText VARCHAR(500), IN CusItem VARCHAR(500),
-    IN CusTruck VARCHAR(250), IN iSave TINYINT, IN DevMobile VARCHAR(100))
+    IN CusTruck VARCHAR(250), IN iSave TINYINT, IN DevMobile VARCHAR(100), IN DevWeigh VARCHAR(100))
 BEGIN
     DECLARE vWeigh VARCHAR(100) DEFAULT IFNULL((SELECT v.DevWeigh FROM GA_tblEntryDev v WHERE v.MRowID = MRowID AND v.SessionID = '' LIMIT 1), '');
     DELETE v FROM GA_tblEntryDev v WHERE v.SessionID = SessionID;
@@ -318,7 +318,7 @@ BEGIN
         DevTel, DevWeigh, DevRemark, Invoice, InvForm, InvSeri, InvNo, InvDate, InvName, InvAddr, InvCode, InvIDNo, InvBuyer, InvMode,
         InvRemark, CusNo, CusDate, CusNationID, CusText, CusItem, CusTruck, DevMobile)
     VALUES (IFNULL(MRowID, ''), SessionID, IFNULL(IsCleared, 0), IFNULL(DevTruckID, ''), IFNULL(DevAddrID, ''), IFNULL(DevShipper, ''),
-        IFNULL(DevReceiver, ''), IFNULL(DevDriver, ''), IFNULL(DevTruck, ''), IFNULL(DevAddr, ''), IFNULL(DevTel, ''), vWeigh,
+        IFNULL(DevReceiver, ''), IFNULL(DevDriver, ''), IFNULL(DevTruck, ''), IFNULL(DevAddr, ''), IFNULL(DevTel, ''), IFNULL(DevWeigh, vWeigh),
         IFNULL(DevRemark, ''), IFNULL(Invoice, ''), IFNULL(InvForm, ''), IFNULL(InvSeri, ''), IFNULL(InvNo, ''), InvDate,
         IFNULL(InvName, ''), IFNULL(InvAddr, ''), IFNULL(InvCode, ''), IFNULL(InvIDNo, ''), IFNULL(InvBuyer, ''), IFNULL(InvMode, ''),
         IFNULL(InvRemark, ''), IFNULL(CusNo, ''), CusDate, IFNULL(CusNationID, ''), IFNULL(CusText, ''), IFNULL(CusItem, ''),
