@@ -148,7 +148,7 @@ Public Class GA_clsEntryDev
 
     ''' <summary>
     ''' Links DevAddrID and DevWeigh to the entry for TransID and MRowID, recording the bank row and
-    ''' the current login.
+    ''' the current login; an empty one keeps what is stored.
     ''' </summary>
     Public Function EntryDev_Set(bankRowID As String) As Boolean
 

@@ -197,6 +197,7 @@ Partial Public Class SM_frmDelivery
             .TransID = MenuAllow.MenuID
             .MRowID = txtMRowID.Text
             .DevAddrID = iRow("MRowID")
+            .DevWeigh = ""
             .EntryDev_Set("")
         End With
     End Sub
@@ -208,6 +209,7 @@ Partial Public Class SM_frmDelivery
         If iRow IsNot Nothing Then
             With Dev
                 .MRowID = txtMRowID.Text
+                .DevAddrID = "" : .DevWeigh = ""
                 If .EntryDev_Set(iRow("MRowID")) Then JS_Funs.JS_ShowAlert(Me, "Lưu thông tin Tài khoản ngân hàng thành công.", "Thông báo . . .")
             End With
         End If

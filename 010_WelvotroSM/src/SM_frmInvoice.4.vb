@@ -121,6 +121,7 @@ Partial Public Class SM_frmInvoice
 
         With Dev
             .MRowID = txtMRowID.Text
+            .DevWeigh = ""
             If Not .EntryDev_Set(dtr.Item("MRowID")) Then Exit Sub
             JS_ShowAlert(Me, "Lưu thông tin Tài khoản ngân hàng thành công.", "Thông báo . . .")
         End With

@@ -157,7 +157,9 @@ END //
 
 CREATE PROCEDURE IM_spRequire_Set(IN MRowID VARCHAR(20), IN DevAddrID VARCHAR(50))
 BEGIN
-    UPDATE IM_tblRequire q SET q.DevAddrID = IFNULL(DevAddrID, '') WHERE q.MRowID = MRowID;
+    UPDATE IM_tblRequire q LEFT JOIN CL_tblObjectAddr a ON a.MRowID = DevAddrID
+       SET q.DevAddrID = IFNULL(DevAddrID, ''), q.DevReceiver = IFNULL(a.Name, q.DevReceiver), q.DevAddr = IFNULL(a.Addr, q.DevAddr)
+     WHERE q.MRowID = MRowID;
 END //
 
 CREATE PROCEDURE IM_spRequireTmp_Save(IN SessionID VARCHAR(20), IN RowID VARCHAR(20), IN MRowID VARCHAR(20), IN SOMRowID VARCHAR(20),

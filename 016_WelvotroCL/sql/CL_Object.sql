@@ -147,9 +147,11 @@ BEGIN
     CALL CL_spImport('CL_tblObjectGrp', 'ObjGrpID', CreatorID, OutputName);
 END //
 
+-- With the object's nation and remark, which the documents' address buttons (SO, SI, IS, IR) take along with the address.
 CREATE PROCEDURE CL_spObjectAddr_Get(IN ObjectID VARCHAR(50))
 BEGIN
-    SELECT t.* FROM CL_tblObjectAddr t WHERE t.ObjectID = ObjectID ORDER BY t.MRowID;
+    SELECT t.*, IFNULL(o.NationID, '') AS NationID, IFNULL(o.Remark, '') AS Remark
+      FROM CL_tblObjectAddr t LEFT JOIN CL_tblObjectList o ON o.ObjectID = t.ObjectID WHERE t.ObjectID = ObjectID ORDER BY t.MRowID;
 END //
 
 CREATE PROCEDURE CL_spObjectAddr_Save(IN ObjectID VARCHAR(50), IN MRowID VARCHAR(50), IN Name VARCHAR(250), IN Addr VARCHAR(500), IN Tel VARCHAR(50), IN Fax VARCHAR(50), IN Contact VARCHAR(250))

@@ -313,25 +313,28 @@ CREATE PROCEDURE GA_spEntryDev_Save1(IN SessionID VARCHAR(20), IN MRowID VARCHAR
     IN CusTruck VARCHAR(250), IN iSave TINYINT, IN DevMobile VARCHAR(100), IN DevWeigh VARCHAR(100))
 BEGIN
     DECLARE vWeigh VARCHAR(100) DEFAULT IFNULL((SELECT v.DevWeigh FROM GA_tblEntryDev v WHERE v.MRowID = MRowID AND v.SessionID = '' LIMIT 1), '');
+    DECLARE vBank VARCHAR(50) DEFAULT IFNULL((SELECT v.BankRowID FROM GA_tblEntryDev v WHERE v.MRowID = MRowID AND v.SessionID = '' LIMIT 1), '');
     DELETE v FROM GA_tblEntryDev v WHERE v.SessionID = SessionID;
     INSERT INTO GA_tblEntryDev (MRowID, SessionID, IsCleared, DevTruckID, DevAddrID, DevShipper, DevReceiver, DevDriver, DevTruck, DevAddr,
         DevTel, DevWeigh, DevRemark, Invoice, InvForm, InvSeri, InvNo, InvDate, InvName, InvAddr, InvCode, InvIDNo, InvBuyer, InvMode,
-        InvRemark, CusNo, CusDate, CusNationID, CusText, CusItem, CusTruck, DevMobile)
+        InvRemark, CusNo, CusDate, CusNationID, CusText, CusItem, CusTruck, DevMobile, BankRowID)
     VALUES (IFNULL(MRowID, ''), SessionID, IFNULL(IsCleared, 0), IFNULL(DevTruckID, ''), IFNULL(DevAddrID, ''), IFNULL(DevShipper, ''),
         IFNULL(DevReceiver, ''), IFNULL(DevDriver, ''), IFNULL(DevTruck, ''), IFNULL(DevAddr, ''), IFNULL(DevTel, ''), IFNULL(DevWeigh, vWeigh),
         IFNULL(DevRemark, ''), IFNULL(Invoice, ''), IFNULL(InvForm, ''), IFNULL(InvSeri, ''), IFNULL(InvNo, ''), InvDate,
         IFNULL(InvName, ''), IFNULL(InvAddr, ''), IFNULL(InvCode, ''), IFNULL(InvIDNo, ''), IFNULL(InvBuyer, ''), IFNULL(InvMode, ''),
         IFNULL(InvRemark, ''), IFNULL(CusNo, ''), CusDate, IFNULL(CusNationID, ''), IFNULL(CusText, ''), IFNULL(CusItem, ''),
-        IFNULL(CusTruck, ''), IFNULL(DevMobile, ''));
+        IFNULL(CusTruck, ''), IFNULL(DevMobile, ''), vBank);
 END //
 
--- Links the delivery address, weight and bank row to a saved entry.
+-- Links the delivery address (with its receiver, address and tel), weight and bank row to a saved entry; what is sent empty stays as stored.
 CREATE PROCEDURE GA_spEntryDev_Set(IN TransID VARCHAR(10), IN MRowID VARCHAR(20), IN DevAddrID VARCHAR(50), IN DevWeigh VARCHAR(100),
     IN BankRowID VARCHAR(50), IN LoginID VARCHAR(20))
 BEGIN
     INSERT IGNORE INTO GA_tblEntryDev (MRowID, SessionID) VALUES (MRowID, '');
-    UPDATE GA_tblEntryDev v
-       SET v.DevAddrID = IFNULL(DevAddrID, ''), v.DevWeigh = IFNULL(DevWeigh, ''), v.BankRowID = IFNULL(BankRowID, ''), v.LoginID = IFNULL(LoginID, '')
+    UPDATE GA_tblEntryDev v LEFT JOIN CL_tblObjectAddr a ON a.MRowID = DevAddrID
+       SET v.DevAddrID = IF(IFNULL(DevAddrID, '') = '', v.DevAddrID, DevAddrID), v.DevReceiver = IFNULL(a.Name, v.DevReceiver),
+           v.DevAddr = IFNULL(a.Addr, v.DevAddr), v.DevTel = IFNULL(a.Tel, v.DevTel), v.DevWeigh = IF(IFNULL(DevWeigh, '') = '', v.DevWeigh, DevWeigh),
+           v.BankRowID = IF(IFNULL(BankRowID, '') = '', v.BankRowID, BankRowID), v.LoginID = IFNULL(LoginID, '')
      WHERE v.MRowID = MRowID AND v.SessionID = '';
 END //
 

@@ -127,18 +127,20 @@ END //
 -- Link check of GA document GAmRowID (menu TransGA) with ticket DWmRowID.
 CREATE PROCEDURE SS_spWeighing_Map1(IN TransGA VARCHAR(10), IN GAmRowID VARCHAR(20), IN DWmRowID VARCHAR(20))
 BEGIN
-    SELECT CASE WHEN w.mRowID IS NULL THEN '1' WHEN w.Weight2 = 0 THEN '2' WHEN w.MergeID <> '' THEN '3' ELSE '' END AS ErrorCode,
-           CASE WHEN w.mRowID IS NULL THEN 'Không có phiếu cân này.' WHEN w.Weight2 = 0 THEN 'Phiếu cân chưa cân ra.'
+    SELECT CASE WHEN w.mRowID IS NULL THEN '1' WHEN w.MergeID <> '' THEN '3' ELSE '' END AS ErrorCode,
+           CASE WHEN w.mRowID IS NULL THEN 'Không có phiếu cân này.'
                 WHEN w.MergeID <> '' THEN CONCAT('Phiếu cân đã gộp vào phiếu ', w.MergeID, '.') ELSE '' END AS ErrorText,
            w.Weight1, w.Weight2, ABS(w.Weight1 - w.Weight2) AS Weight
       FROM (SELECT IFNULL(DWmRowID, '') AS ID) k LEFT JOIN SS_tblWeighing w ON w.mRowID = k.ID;
 END //
 
--- An empty DWmRowID removes the link.
+-- An empty DWmRowID removes the link. The document's weigh ticket box (GA_tblEntryDev.DevWeigh) shows the linked ticket.
 CREATE PROCEDURE SS_spWeighing_Map2(IN GAmRowID VARCHAR(20), IN DWmRowID VARCHAR(20), IN Weight3 DECIMAL(18,2), IN Remark3 VARCHAR(500),
     IN LoginID VARCHAR(20), IN MenuID VARCHAR(10))
 BEGIN
     DELETE m FROM SS_tblWeighingMap m WHERE m.GAmRowID = GAmRowID;
+    INSERT INTO GA_tblEntryDev (MRowID, SessionID, DevWeigh) VALUES (GAmRowID, '', IFNULL(DWmRowID, ''))
+        ON DUPLICATE KEY UPDATE DevWeigh = IFNULL(DWmRowID, '');
     IF IFNULL(DWmRowID, '') <> '' THEN
         INSERT INTO SS_tblWeighingMap (GAmRowID, TransGA, DWmRowID, Weight3, Remark3, CreatorID)
         VALUES (GAmRowID, IFNULL(MenuID, ''), DWmRowID, IFNULL(Weight3, 0), IFNULL(Remark3, ''), IFNULL(LoginID, ''));
