@@ -401,7 +401,8 @@ Public Class SMTests
     End Sub
 
     ' The invoice takes the lines of the sales note typed in, priced and discounted as on the note (10%: 40 off 400); saved, it comes
-    ' back on reopen. Its VAT invoice (InvVat) prints its number and its own line, at 0% VAT, for the note's 360.
+    ' back on reopen. Its VAT invoice (InvVat) prints its number and its own line, at 0% VAT, for the note's 360. The customer's
+    ' account picked with the bank button, then Sửa + Lưu, keeps both the account and the weight saved with the invoice.
     <Fact>
     Public Sub Invoice_SavesTheTypedNotesLinesAndPrintsThemOnItsVatInvoice()
         Clear()
@@ -418,12 +419,24 @@ Public Class SMTests
         Session.Enter(screen, "cmbDebtAcctID", "131T7")
         Session.Enter(screen, "cmbVatAcctID", "3331T7")
         Session.Enter(screen, "txtInvNo", "0000711")
+        Session.Enter(screen, "txtDevWeigh", "2743 KG")
         Save(screen)
         Dim reopened = Session.Open("SV")
         Pick(reopened, "Memo1", "T7 hóa đơn")
         Assert.Equal(Item & " 4 400 40 360", String.Join(" ", {"ItemID", "QtyUM", "OrglAmt", "OrglAmtDis", "OrglAmtAftVat"}.Select(Function(f) Cell(reopened, "dgvItem", f))))
         Print(reopened, "FRGAINV01")
         Assert.Equal({"0000711 Hàng thử 360 0 360"}, Rows("SELECT CONCAT(InvNo, ' ', Remark1, ' ', ROUND(BaseAmtBefVat), ' ', ROUND(BaseAmtVat), ' ', ROUND(BaseAmtAftVat)) FROM `z" & JS_OutputName & "_GA_tmpInvoice1`"))
+        Exec("REPLACE INTO CL_tblObjectBank (MRowID, ObjectID, BankNo) VALUES ('T7SB', '" & Customer & "', 'KBANK2')")
+        Session.Find(Of DevExpress.XtraTab.XtraTabControl)(reopened, "tabCommon").SelectedTabPage = Session.Find(Of DevExpress.XtraTab.XtraTabPage)(reopened, "pageInv")
+        Using OnDialog(Of Welvotro.CL.CL_frmObjectBank)(Sub(f) Session.Press(f, "btnOK"))
+            Session.Press(reopened, "btnBank")
+        End Using
+        Session.Press(reopened, "btnEdit")
+        Save(reopened)
+        Dim again = Session.Open("SV")
+        Pick(again, "Memo1", "T7 hóa đơn")
+        Assert.Equal("2743 KG", Session.Find(Of Control)(again, "txtDevWeigh").Text)
+        Assert.Equal({"T7SB"}, Rows("SELECT v.BankRowID FROM GA_tblEntryDev v JOIN GA_tblEntry e ON e.MRowID = v.MRowID WHERE e.Memo1 = 'T7 hóa đơn' AND v.SessionID = ''"))
     End Sub
 
     ' Prints the reopened document as the template picked in the screen's print dialog, which the timer answers.
@@ -1038,6 +1051,22 @@ Public Class SMTests
         timer.Dispose()
         Dim note = Session.Find(Of Control)(reopened, "txtMRowID").Text
         Assert.Equal({"SI T7SW 980"}, Rows("SELECT CONCAT(TransGA, ' ', DWmRowID, ' ', ROUND(Weight3)) FROM SS_tblWeighingMap WHERE GAmRowID = '" & note & "'"))
+    End Sub
+
+    ' The note's address button on a saved note fills the receiver and the customer's remark from the address picked and stores it.
+    <Fact>
+    Public Sub Delivery_AddrFillsTheReceiverAndStoresTheAddress()
+        Clear()
+        Exec("UPDATE CL_tblObjectList SET Remark = 'T7 ghi chú' WHERE ObjectID = '" & Customer & "'")
+        Exec("REPLACE INTO CL_tblObjectAddr (MRowID, ObjectID, Name, Addr, Tel) VALUES ('T7SA', '" & Customer & "', 'Chị Hai', '300 Cộng Hòa', '0902')")
+        Dim reopened = EnterNote("SI")
+        Session.Find(Of DevExpress.XtraTab.XtraTabControl)(reopened, "tabEntry").SelectedTabPage = Session.Find(Of DevExpress.XtraTab.XtraTabPage)(reopened, "pageDev")
+        Using OnDialog(Of Welvotro.CL.CL_frmObjectAddr)(Sub(f) Session.Press(f, "btnOK"))
+            Session.Press(reopened, "btnAddr")
+        End Using
+        Assert.Equal("Chị Hai T7 ghi chú", Session.Find(Of Control)(reopened, "txtDevReceiver").Text & " " & Session.Find(Of Control)(reopened, "txtDevRemark").Text)
+        Dim note = Session.Find(Of Control)(reopened, "txtMRowID").Text
+        Assert.Equal({"T7SA 300 Cộng Hòa Chị Hai"}, Rows("SELECT CONCAT(DevAddrID, ' ', DevAddr, ' ', DevReceiver) FROM GA_tblEntryDev WHERE MRowID = '" & note & "' AND SessionID = ''"))
     End Sub
 
     ' The DM setup's rules bar selling to the customer: first a debt owed 10 days past due with iDenySM1 at 5, then, that rule off
