@@ -326,6 +326,57 @@ Public Class SSTests
         End Try
     End Sub
 
+    ' A loaded truck's ticket, only weighed in, is linked to an IT through its btnWeigh (SS_frmWeighingMap): the IT shows the
+    ' ticket in its weigh ticket box, also on reopening, and the truck, its ticket now carrying the IT, is weighed out loaded.
+    <Fact>
+    Public Sub TicketWeighedInIsLinkedToAnITAndWeighedOutLoaded()
+        Exec("REPLACE INTO SS_tblWeighing (mRowID, DevCode, DevDate, DevDate1, Weight1) VALUES ('T9SSV', 'Xuất hàng', CURDATE(), NOW(), 15200)")
+        Exec("REPLACE INTO GA_tblEntry (MRowID, DocumentID, DocumentDate, BranchID, TransID) VALUES ('T9SSIT', 'T9SSIT', CURDATE(), '" & JS_BranchID & "', 'IT')")
+        Exec("REPLACE INTO IM_tblMove (MRowID) VALUES ('T9SSIT')")
+        For Each link In {True, False}
+            Dim doc = Session.Open("IT")
+            Try
+                Dim list = Session.Find(Of GridView)(doc, "dgvList")
+                list.FocusedRowHandle = Enumerable.Range(0, list.RowCount).First(Function(r) "T9SSIT".Equals(list.GetRowCellValue(r, "MRowID")))
+                Session.Find(Of DevExpress.XtraTab.XtraTabControl)(doc, "tabList").SelectedTabPage = Session.Find(Of DevExpress.XtraTab.XtraTabPage)(doc, "pageDoc")
+                Session.Find(Of DevExpress.XtraTab.XtraTabControl)(doc, "tabEntry").SelectedTabPage = Session.Find(Of DevExpress.XtraTab.XtraTabPage)(doc, "pageDev")
+                If link Then
+                    Dim timer As New Timer With {.Interval = 100}
+                    AddHandler timer.Tick, Sub()
+                                               Dim f = Application.OpenForms.OfType(Of SS_frmWeighingMap).FirstOrDefault(Function(o) o.Visible)
+                                               If f Is Nothing Then Exit Sub
+                                               timer.Stop()
+                                               Try
+                                                   Session.Enter(f, "txtScanID", "T9SSV")
+                                                   Using Session.Answer(DialogResult.OK)   ' a refusal's message
+                                                       Session.Press(Session.Find(Of Control)(f, "JS_ActionBar1"), "btnSave")
+                                                   End Using
+                                               Finally
+                                                   If f.DialogResult = DialogResult.None Then f.DialogResult = DialogResult.Cancel
+                                               End Try
+                                           End Sub
+                    timer.Start()
+                    Session.Press(doc, "btnWeigh")
+                    timer.Dispose()
+                End If
+                Assert.Equal("T9SSV", Session.Find(Of Control)(doc, "txtDevWeigh").Text)
+            Finally
+                doc.Close()
+            End Try
+        Next
+        Dim screen = Session.Open("YPVW")
+        Try
+            Weigh(Of SS_frmWeighing2)(18350D, Sub()
+                                                  Session.Enter(screen, "txtScanID", "T9SSV")
+                                                  KeyPress(Session.Find(Of Control)(screen, "txtScanID"), Keys.Enter)
+                                              End Sub,
+                                      Sub(f) Session.Press(f, "btnSave"), gross:="nudSerial")
+        Finally
+            screen.Close()
+        End Try
+        Assert.Equal(18350D, CDec(Table("SELECT Weight2 FROM SS_tblWeighing WHERE mRowID = 'T9SSV'").Rows(0)(0)))
+    End Sub
+
     ''' <summary>Store T9SSK of the branch, and item T9SSW (KG, M, M; 1 kg = 2 m), in the lists the screens read.</summary>
     Private Shared Sub Store()
         Exec("INSERT IGNORE INTO CL_tblStoreList (StoreID, StoreName1, BranchID, iStore) VALUES ('T9SSK', 'Kho cân thử', '" & JS_BranchID & "', 1)")
