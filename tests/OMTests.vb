@@ -711,6 +711,25 @@ Public Class OMTests
         Assert.Equal("T8OM", CStr(Session.Find(Of GridView)(reopened, "dgvItemM").GetRowCellValue(0, "MItemID")))
     End Sub
 
+    ' OF: a truck ticket only weighed in, linked through the weigh button (in Sửa) to the receipt after T8OF-1 in the list, shows in
+    ' its "Số phiếu cân xe" box at once, and Lưu keeps it stored.
+    <Fact>
+    Public Sub Product_WeighShowsTheLinkedTruckTicketAndSaveKeepsIt()
+        Dim screen = ProductDoc("OF", 1, "T8OF-2")
+        Materials(screen)
+        Save(screen)
+        Exec("REPLACE INTO SS_tblWeighing (mRowID, DevDate, DevDate1, Weight1, Weight2) VALUES ('T8OW', CURDATE(), NOW(), 15200, 0)")
+        Session.Press(screen, "btnEdit")
+        Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabCommon").SelectedTabPage = Session.Find(Of DevExpress.XtraTab.XtraTabPage)(screen, "pageDev")
+        OnDialog(Of Welvotro.SS.SS_frmWeighingMap)(Sub(f)
+                                                       Session.Enter(f, "txtScanID", "T8OW")
+                                                       Session.Press(Session.Find(Of Control)(f, "JS_ActionBar1"), "btnSave")
+                                                   End Sub, Sub() Session.Press(screen, "btnWeigh"))
+        Assert.Equal("T8OW", Session.Find(Of Control)(screen, "txtDevWeigh").Text)
+        Save(screen)
+        Assert.Equal({"T8OW"}, Rows("SELECT DevWeigh FROM GA_tblEntryDev WHERE SessionID = '' AND MRowID = '" & Session.Find(Of Control)(screen, "txtMRowID").Text & "'"))
+    End Sub
+
     ' OM: a move takes 20 of the fabric sent out for the vendor's order T8OO-1 (150, none used yet) over to its order T8OO-2, whose norm
     ' asks 50; the line pulled from the tools is saved under the move with both orders and comes back on reopen.
     <Fact>
