@@ -312,8 +312,9 @@ CREATE PROCEDURE GA_spEntryDev_Save1(IN SessionID VARCHAR(20), IN MRowID VARCHAR
     IN CusNo VARCHAR(50), IN CusDate DATE, IN CusNationID VARCHAR(50), IN CusText VARCHAR(500), IN CusItem VARCHAR(500),
     IN CusTruck VARCHAR(250), IN iSave TINYINT, IN DevMobile VARCHAR(100), IN DevWeigh VARCHAR(100))
 BEGIN
-    DECLARE vWeigh VARCHAR(100) DEFAULT IFNULL((SELECT v.DevWeigh FROM GA_tblEntryDev v WHERE v.MRowID = MRowID AND v.SessionID = '' LIMIT 1), '');
-    DECLARE vBank VARCHAR(50) DEFAULT IFNULL((SELECT v.BankRowID FROM GA_tblEntryDev v WHERE v.MRowID = MRowID AND v.SessionID = '' LIMIT 1), '');
+    DECLARE vWeigh VARCHAR(100) DEFAULT '';
+    DECLARE vBank VARCHAR(50) DEFAULT '';
+    SELECT v.DevWeigh, v.BankRowID INTO vWeigh, vBank FROM GA_tblEntryDev v WHERE v.MRowID = MRowID AND v.SessionID = '' LIMIT 1;
     DELETE v FROM GA_tblEntryDev v WHERE v.SessionID = SessionID;
     INSERT INTO GA_tblEntryDev (MRowID, SessionID, IsCleared, DevTruckID, DevAddrID, DevShipper, DevReceiver, DevDriver, DevTruck, DevAddr,
         DevTel, DevWeigh, DevRemark, Invoice, InvForm, InvSeri, InvNo, InvDate, InvName, InvAddr, InvCode, InvIDNo, InvBuyer, InvMode,
