@@ -201,6 +201,34 @@ Public Class IMTests
         Assert.Contains("Chuyển kho thử", Enumerable.Range(0, list.RowCount).Select(Function(i) CStr(list.GetRowCellValue(i, "Memo1"))))
     End Sub
 
+    ' IT: a transfer saved, edited and saved, then edited and undone: its memo box shows the stored memo, and the next edit and save
+    ' keeps it.
+    <Fact>
+    Public Sub Transfer_UndoAfterASaveShowsTheStoredMemoAndTheNextSaveKeepsIt()
+        Clear()
+        Stock("II", S1, 10D, 1000D, Today)
+        Dim screen = TransferTyped()
+        Using Session.Answer(DialogResult.Cancel)
+            Session.Press(screen, "btnSave")
+        End Using
+        Session.Press(screen, "btnEdit")
+        Session.Enter(screen, "txtMemo2", "Đã lưu")
+        Using Session.Answer(DialogResult.Cancel)
+            Session.Press(screen, "btnSave")
+        End Using
+        Session.Press(screen, "btnEdit")
+        Session.Enter(screen, "txtMemo2", "Bỏ đi")
+        Using Session.Answer(DialogResult.Yes)
+            Session.Press(screen, "btnUndo")
+        End Using
+        Assert.Equal("Đã lưu", Session.Find(Of Control)(screen, "txtMemo2").Text)
+        Session.Press(screen, "btnEdit")
+        Using Session.Answer(DialogResult.Cancel)
+            Session.Press(screen, "btnSave")
+        End Using
+        Assert.Equal({"Đã lưu"}, Rows("SELECT Memo2 FROM GA_tblEntry WHERE Memo1 = 'Chuyển kho thử'"))
+    End Sub
+
     ' IT's stock button lists the transfer's line in both its stores with their stock, typed (staged lines) and then saved.
     <Fact>
     Public Sub Transfer_StockButton_ListsItsLineInBothStoresBeforeAndAfterTheSave()

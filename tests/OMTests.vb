@@ -513,6 +513,49 @@ Public Class OMTests
         Assert.Equal("T8OM", CStr(Session.Find(Of GridView)(reopened, "dgvItemM").GetRowCellValue(0, "MItemID")))
     End Sub
 
+    ' OO: a new order saved with no number shows the number the server gave it; edited and saved, then edited and undone, its memo
+    ' box shows the stored memo, and the next edit and save keeps it.
+    <Fact>
+    Public Sub Order_ShowsItsNumberAfterSaveAndUndoShowsTheStoredMemo()
+        Clear()
+        Exec("INSERT IGNORE INTO CL_tblStoreList (StoreID, StoreName1, iStore) VALUES ('T8OG', 'Kho nhà gia công thử', 2)")
+        Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1, UMID, UMID1, Factor, Factor1, iItem, StoreID) VALUES ('T8OM', 'Vải thử', 'MET', 'MET', 1, 1, 2, 'T8OK')")
+        Exec("INSERT IGNORE INTO CL_tblVatList (VatID, VatName1, VatPer) VALUES ('T8V10', 'Thuế 10% thử', 10)")
+        Exec("DELETE FROM MM_tblNormM WHERE MRowID = 'T8ON'")
+        Exec("DELETE FROM MM_tblNorm WHERE FItemID = '" & Item & "'")
+        Exec("INSERT INTO MM_tblNorm (MRowID, FItemID, iApp) VALUES ('T8ON', '" & Item & "', 3)")
+        Exec("INSERT INTO MM_tblNormM (RowID, MRowID, MItemID, LossPer, QtyUM1, iRow) VALUES ('T8ON1', 'T8ON', 'T8OM', 0, 2, 1)")
+        Exec("DELETE FROM MM_tblOrderM WHERE MItemID = 'T8OM'")
+        JS_dtVat = Nothing
+        Dim screen = Session.Open("OO")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "slkObjectID", Vendor)
+        Session.Enter(screen, "txtMemo1", "Gia công thử")
+        Session.Enter(screen, "cmbStageID", "T8OS")
+        Session.Enter(screen, "cmbStoreID", "T8OG")
+        Dim lines = Session.Find(Of GridView)(screen, "dgbItemF")
+        Invoke(lines, "OnClick", EventArgs.Empty)
+        lines.SetRowCellValue(0, "FItemID", Item)
+        lines.SetRowCellValue(0, "VatID", "T8V10")
+        lines.SetRowCellValue(0, "QtyUM", 40D)
+        lines.SetRowCellValue(0, "QtyUM1", 40D)
+        Invoke(Session.Find(Of Control)(screen, "btnCalcM2"), "OnClick", EventArgs.Empty)
+        Save(screen)
+        Assert.Equal(Rows("SELECT OrderID FROM MM_tblOrder WHERE ObjectID = '" & Vendor & "'"), {Session.Find(Of Control)(screen, "txtOrderID").Text})
+        Session.Press(screen, "btnEdit")
+        Session.Enter(screen, "txtMemo1", "Đã lưu")
+        Save(screen)
+        Session.Press(screen, "btnEdit")
+        Session.Enter(screen, "txtMemo1", "Bỏ đi")
+        Using Session.Answer(DialogResult.Yes)
+            Session.Press(screen, "btnUndo")
+        End Using
+        Assert.Equal("Đã lưu", Session.Find(Of Control)(screen, "txtMemo1").Text)
+        Session.Press(screen, "btnEdit")
+        Save(screen)
+        Assert.Equal({"Đã lưu"}, Rows("SELECT Memo1 FROM MM_tblOrder WHERE ObjectID = '" & Vendor & "'"))
+    End Sub
+
     ' A new receipt (OF) or return (OT) numbered id of the vendor's order T8OO-1 (40 of it received by T8OF-1), its header filled as
     ' its save asks, the order's lines loaded from the tools; the product's norm takes 2 of the fabric a piece.
     Friend Shared Function ProductDoc(code As String, mode As Integer, id As String, Optional more As String = Nothing, Optional pull As Boolean = True) As Form

@@ -49,7 +49,7 @@ Partial Public Class OM_frmMaterialOE
         ' A Nothing result means the weigh screen changed nothing, so the document is reloaded
         ' only when something came back.
         Dim rst As String = AP_Weigh(MenuAllow)
-        If rst IsNot Nothing Then List.ListEdit() : txtDevWeigh.DataBindings(0).ReadValue()
+        If rst IsNot Nothing Then List.ListEdit()
     End Sub
 
     Private Sub btnAutoID_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnAutoID.Click

@@ -544,7 +544,6 @@ L0:
 
         ' Binding dữ liệu vào Form và Grid
         List.ListEdit()
-        txtDevWeigh.DataBindings(0).ReadValue()
     End Sub
 
     Private Sub btnCalc_Click(sender As Object, e As EventArgs) Handles btnCalc.Click

@@ -237,7 +237,7 @@ Line1:
         MenuAllow.ParaFR.Date1 = cldDocumentDate.DateTime
         Dim eMsg As String = AP.Func.AP_Weigh(MenuAllow)
         ' The list is refreshed only when AP_Weigh returns a message; Nothing means no refresh.
-        If eMsg IsNot Nothing Then List.ListEdit() : txtDevWeigh.DataBindings(0).ReadValue()
+        If eMsg IsNot Nothing Then List.ListEdit()
     End Sub
     Private Sub btnCalcF_Click(sender As Object, e As EventArgs) Handles btnCalcF.Click
         If iStatus <= 1 Then Exit Sub

@@ -181,7 +181,6 @@ Partial Public Class OM_frmReturn
         Dim sError = AP_Weigh(MenuAllow)
         If sError IsNot Nothing Then
             List.ListEdit()
-            txtDevWeigh.DataBindings(0).ReadValue()
         End If
     End Sub
 

@@ -190,7 +190,6 @@ Partial Public Class IM_frmInside
         MenuAllow.ParaFR.Date1 = cldDocumentDate.DateTime
         If Func.AP_Weigh(MenuAllow) Is Nothing Then Return
         List.ListEdit()
-        txtDevWeigh.DataBindings(0).ReadValue()
     End Sub
     Private Sub btnCalc_Click(sender As Object, e As EventArgs) Handles btnCalc.Click
         If iStatus <= 1 Then Return

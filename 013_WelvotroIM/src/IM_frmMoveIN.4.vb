@@ -70,7 +70,6 @@ Partial Public Class IM_frmMoveIN
         Dim TransID As String = AP_Weigh(MenuAllow)
         If TransID IsNot Nothing Then
             List.ListEdit()
-            txtDevWeigh.DataBindings(0).ReadValue()
         End If
     End Sub
     Private Sub CustomButtonClick(sender As Object, e As DevExpress.XtraBars.Docking2010.BaseButtonEventArgs) Handles grbList.CustomButtonClick

@@ -408,7 +408,6 @@ L1:
         ' ListEdit is called only when AP_Weigh returns a value.
         If Not s Is Nothing Then
             [List].ListEdit()
-            txtDevWeigh.DataBindings(0).ReadValue()
         End If
     End Sub
 

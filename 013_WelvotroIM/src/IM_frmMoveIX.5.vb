@@ -482,7 +482,6 @@ L1:
         Dim Frr As String = AP.Func.AP_Weigh(MenuAllow)
         If Not Frr Is Nothing Then
             List.ListEdit()
-            txtDevWeigh.DataBindings(0).ReadValue()
         End If
     End Sub
     Private Sub btnCalc_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCalc.Click

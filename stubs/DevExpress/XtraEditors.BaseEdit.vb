@@ -30,6 +30,7 @@ Namespace DevExpress.XtraEditors
             SetStyle(ControlStyles.Selectable, True)
             TabStop = True
             Size = New Size(100, 20)
+            AddHandler DataBindings.CollectionChanged, Sub() HookBoundLists()
         End Sub
 
         <Browsable(False)> Public Property EnterMoveNextControl As Boolean
@@ -218,6 +219,81 @@ Namespace DevExpress.XtraEditors
             CommitText()
             Properties.RaiseValidating(Me, e)
             MyBase.OnValidating(e)
+        End Sub
+
+        ''' Under Mono a CurrencyManager stops showing a change that code makes to its current row once an edit of that row has
+        ''' ended (after a save or a move), though its list still raises ItemChanged. The editor then shows each bound field of
+        ''' the current row that changed since it last looked, as the CurrencyManager does on .NET; a field that did not change
+        ''' leaves what the user typed and has not yet written.
+        Private ReadOnly _boundLists As New Dictionary(Of IBindingList, BindingManagerBase)
+        Private ReadOnly _rowValues As New Dictionary(Of Binding, Object)
+        Protected Overrides Sub OnBindingContextChanged(e As EventArgs)
+            MyBase.OnBindingContextChanged(e)
+            HookBoundLists()
+        End Sub
+        Private Function ManagerOf(b As Binding) As BindingManagerBase
+            If BindingContext Is Nothing OrElse b.DataSource Is Nothing Then Return Nothing
+            Return BindingContext(b.DataSource, b.BindingMemberInfo.BindingPath)
+        End Function
+        Private Sub UnhookBoundLists()
+            For Each p In _boundLists
+                RemoveHandler p.Key.ListChanged, AddressOf BoundList_ListChanged
+                RemoveHandler p.Value.CurrentChanged, AddressOf BoundList_Moved
+            Next
+            _boundLists.Clear()
+            _rowValues.Clear()
+        End Sub
+        Private Sub HookBoundLists()
+            UnhookBoundLists()
+            If IsDisposed Then Return
+            For Each b As Binding In DataBindings
+                Dim m = TryCast(ManagerOf(b), CurrencyManager)
+                Dim l = If(m Is Nothing, Nothing, TryCast(m.List, IBindingList))
+                If l Is Nothing OrElse _boundLists.ContainsKey(l) Then Continue For
+                _boundLists.Add(l, m)
+                AddHandler l.ListChanged, AddressOf BoundList_ListChanged
+                AddHandler m.CurrentChanged, AddressOf BoundList_Moved
+                RememberRow(m)
+            Next
+        End Sub
+        Private Function RowValue(b As Binding, m As BindingManagerBase) As Object
+            If m.Position < 0 OrElse m.Position >= m.Count Then Return Nothing
+            Dim field = m.GetItemProperties().Find(b.BindingMemberInfo.BindingField, True)
+            Return If(field Is Nothing, Nothing, field.GetValue(m.Current))
+        End Function
+        Private Sub RememberRow(m As BindingManagerBase)
+            For Each b As Binding In DataBindings
+                If ManagerOf(b) Is m Then _rowValues(b) = RowValue(b, m)
+            Next
+        End Sub
+        Private Sub BoundList_Moved(sender As Object, e As EventArgs)
+            If Not IsDisposed Then RememberRow(CType(sender, BindingManagerBase))
+        End Sub
+        Private Sub BoundList_ListChanged(sender As Object, e As ListChangedEventArgs)
+            Dim m As BindingManagerBase = Nothing
+            If IsDisposed OrElse Not _boundLists.TryGetValue(CType(sender, IBindingList), m) Then Return
+            If e.ListChangedType <> ListChangedType.ItemChanged Then
+                RememberRow(m)
+                Return
+            End If
+            If e.NewIndex <> m.Position Then Return
+            For Each b As Binding In DataBindings.Cast(Of Binding).ToArray()
+                If ManagerOf(b) IsNot m Then Continue For
+                Dim value = RowValue(b, m), was As Object = Nothing
+                Dim changed = _rowValues.TryGetValue(b, was) AndAlso Not SameValue(was, value)
+                _rowValues(b) = value
+                Dim shown = TypeDescriptor.GetProperties(Me).Find(b.PropertyName, True)
+                If changed AndAlso shown IsNot Nothing AndAlso Not SameValue(shown.GetValue(Me), value) Then b.ReadValue()
+            Next
+        End Sub
+        Private Shared Function SameValue(a As Object, b As Object) As Boolean
+            If Object.Equals(a, b) Then Return True
+            Dim s = Function(v As Object) If(v Is DBNull.Value, "", Convert.ToString(v, Globalization.CultureInfo.InvariantCulture))
+            Return s(a) = s(b)
+        End Function
+        Protected Overrides Sub Dispose(disposing As Boolean)
+            If disposing Then UnhookBoundLists()
+            MyBase.Dispose(disposing)
         End Sub
 
         ''' The value. Setting it raises EditValueChanging (which may cancel) and EditValueChanged.
