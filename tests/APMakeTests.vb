@@ -241,6 +241,22 @@ Public Class APMakeTests
         Assert.Equal({"0"}, Rows("SELECT iClosed FROM MM_tblOrder WHERE MRowID = 'T9MO1'"))
     End Sub
 
+    ' An approved order's approval taken back on its status bar: no exception, the order pending in the DB and on the screen, and the
+    ' list moves onto it again.
+    <Fact>
+    Public Sub ApprovalTakenBack_LeavesTheOrderPendingAndTheListMovesOntoIt()
+        Clear()
+        Order(0D, 0D)
+        Exec("UPDATE MM_tblOrder SET iApp = 3 WHERE MRowID = 'T9MO1'")
+        Dim screen = OpenDoc("MO", "T9MO1")
+        Dim group = CType(screen.GetType().GetProperty("JS_GroupControl1", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(screen), DevExpress.XtraEditors.GroupControl)
+        group.PerformCustomButtonClick(group.CustomHeaderButtons.Cast(Of DevExpress.XtraEditors.ButtonPanel.IBaseButton).First(Function(b) "Status".Equals(b.Properties.Tag)))
+        Assert.Null(Session.Thrown(Sub() Session.Press(Session.Find(Of AP_EntryBar)(screen, "EntryBar"), "btniApp")))
+        Assert.Equal({"1"}, Rows("SELECT iApp FROM MM_tblOrder WHERE MRowID = 'T9MO1'"))
+        Assert.Equal("1", Session.Find(Of JS_Combo)(screen, "cmbiApp").Text)
+        Assert.Equal("T9MO1", Session.Find(Of Control)(OpenDoc("MO", "T9MO1"), "txtMRowID").Text)
+    End Sub
+
     ' The print menu's item cards (AP_frmItemCard, IBC.M) of an order: the ticked product line prints with the order's number.
     <Fact>
     Public Sub ItemCard_FromAnOrdersInfoMenu_PrintsTheProductWithTheOrdersNumber()

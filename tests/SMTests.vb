@@ -1053,7 +1053,7 @@ Public Class SMTests
         Assert.Equal({"SI T7SW 980"}, Rows("SELECT CONCAT(TransGA, ' ', DWmRowID, ' ', ROUND(Weight3)) FROM SS_tblWeighingMap WHERE GAmRowID = '" & note & "'"))
     End Sub
 
-    ' The note's address button on a saved note fills the receiver and the customer's remark from the address picked and stores it.
+    ' The note's address button on a saved note fills the receiver and the customer's remark from the address picked and stores both.
     <Fact>
     Public Sub Delivery_AddrFillsTheReceiverAndStoresTheAddress()
         Clear()
@@ -1066,7 +1066,7 @@ Public Class SMTests
         End Using
         Assert.Equal("Chị Hai T7 ghi chú", Session.Find(Of Control)(reopened, "txtDevReceiver").Text & " " & Session.Find(Of Control)(reopened, "txtDevRemark").Text)
         Dim note = Session.Find(Of Control)(reopened, "txtMRowID").Text
-        Assert.Equal({"T7SA 300 Cộng Hòa Chị Hai"}, Rows("SELECT CONCAT(DevAddrID, ' ', DevAddr, ' ', DevReceiver) FROM GA_tblEntryDev WHERE MRowID = '" & note & "' AND SessionID = ''"))
+        Assert.Equal({"T7SA 300 Cộng Hòa Chị Hai T7 ghi chú"}, Rows("SELECT CONCAT(DevAddrID, ' ', DevAddr, ' ', DevReceiver, ' ', DevRemark) FROM GA_tblEntryDev WHERE MRowID = '" & note & "' AND SessionID = ''"))
     End Sub
 
     ' The DM setup's rules bar selling to the customer: first a debt owed 10 days past due with iDenySM1 at 5, then, that rule off

@@ -148,13 +148,13 @@ BEGIN
     END IF;
 END //
 
--- Takes the document back to not approved (iApp 0).
+-- Takes the document's approval back: it is pending again (iApp 1).
 CREATE PROCEDURE AP_spApprovedLog_Set(IN TransID VARCHAR(10), IN BranchID VARCHAR(10), IN MRowID VARCHAR(20))
 BEGIN
     DECLARE t VARCHAR(64);
     SELECT m.TblName INTO t FROM AP_tblEntryMap m WHERE m.TransID = TransID;
     IF t IS NOT NULL THEN
-        SET @AP_sql = CONCAT('UPDATE `', t, '` e SET e.iApp = 0 WHERE e.MRowID = ?');
+        SET @AP_sql = CONCAT('UPDATE `', t, '` e SET e.iApp = 1 WHERE e.MRowID = ?');
         SET @AP_m = MRowID;
         PREPARE AP_stmt FROM @AP_sql; EXECUTE AP_stmt USING @AP_m; DEALLOCATE PREPARE AP_stmt;
     END IF;

@@ -171,14 +171,14 @@ DELIMITER ;
 
 DELIMITER //
 
--- An order's or a quotation's delivery address picked from the customer's addresses (DevAddrID: the receiver, address and phone come
--- with it), or else its signer (ObjSignID, one of CL_tblObjectSigner's).
+-- An order's or a quotation's delivery address picked from the customer's addresses (DevAddrID: the receiver, address and phone, and on an
+-- order the customer's remark, come with it), or else its signer (ObjSignID, one of CL_tblObjectSigner's).
 CREATE PROCEDURE SM_spOrder_Set(IN MRowID VARCHAR(20), IN DevAddrID VARCHAR(50), IN ObjSignID VARCHAR(20))
 BEGIN
     IF IFNULL(DevAddrID, '') <> '' THEN
-        UPDATE SM_tblOrder o LEFT JOIN CL_tblObjectAddr a ON a.MRowID = DevAddrID
+        UPDATE SM_tblOrder o LEFT JOIN CL_tblObjectAddr a ON a.MRowID = DevAddrID LEFT JOIN CL_tblObjectList c ON c.ObjectID = a.ObjectID
            SET o.DevAddrID = DevAddrID, o.DevReceiver = IFNULL(a.Name, o.DevReceiver), o.DevAddr = IFNULL(a.Addr, o.DevAddr),
-               o.DevTel = IFNULL(a.Tel, o.DevTel)
+               o.DevTel = IFNULL(a.Tel, o.DevTel), o.DevRemark = IFNULL(c.Remark, o.DevRemark)
          WHERE o.MRowID = MRowID;
     ELSE
         UPDATE SM_tblOrder o SET o.ObjSignID = IFNULL(ObjSignID, '') WHERE o.MRowID = MRowID;

@@ -157,8 +157,9 @@ END //
 
 CREATE PROCEDURE IM_spRequire_Set(IN MRowID VARCHAR(20), IN DevAddrID VARCHAR(50))
 BEGIN
-    UPDATE IM_tblRequire q LEFT JOIN CL_tblObjectAddr a ON a.MRowID = DevAddrID
-       SET q.DevAddrID = IFNULL(DevAddrID, ''), q.DevReceiver = IFNULL(a.Name, q.DevReceiver), q.DevAddr = IFNULL(a.Addr, q.DevAddr)
+    UPDATE IM_tblRequire q LEFT JOIN CL_tblObjectAddr a ON a.MRowID = DevAddrID LEFT JOIN CL_tblObjectList c ON c.ObjectID = a.ObjectID
+       SET q.DevAddrID = IFNULL(DevAddrID, ''), q.DevReceiver = IFNULL(a.Name, q.DevReceiver), q.DevAddr = IFNULL(a.Addr, q.DevAddr),
+           q.DevRemark = IFNULL(c.Remark, q.DevRemark)
      WHERE q.MRowID = MRowID;
 END //
 

@@ -327,14 +327,15 @@ BEGIN
         IFNULL(CusTruck, ''), IFNULL(DevMobile, ''), vBank);
 END //
 
--- Links the delivery address (with its receiver, address and tel), weight and bank row to a saved entry; what is sent empty stays as stored.
+-- Links the delivery address (with its receiver, address and tel, and its customer's remark), weight and bank row to a saved entry; what is
+-- sent empty stays as stored.
 CREATE PROCEDURE GA_spEntryDev_Set(IN TransID VARCHAR(10), IN MRowID VARCHAR(20), IN DevAddrID VARCHAR(50), IN DevWeigh VARCHAR(100),
     IN BankRowID VARCHAR(50), IN LoginID VARCHAR(20))
 BEGIN
     INSERT IGNORE INTO GA_tblEntryDev (MRowID, SessionID) VALUES (MRowID, '');
-    UPDATE GA_tblEntryDev v LEFT JOIN CL_tblObjectAddr a ON a.MRowID = DevAddrID
+    UPDATE GA_tblEntryDev v LEFT JOIN CL_tblObjectAddr a ON a.MRowID = DevAddrID LEFT JOIN CL_tblObjectList c ON c.ObjectID = a.ObjectID
        SET v.DevAddrID = IF(IFNULL(DevAddrID, '') = '', v.DevAddrID, DevAddrID), v.DevReceiver = IFNULL(a.Name, v.DevReceiver),
-           v.DevAddr = IFNULL(a.Addr, v.DevAddr), v.DevTel = IFNULL(a.Tel, v.DevTel), v.DevWeigh = IF(IFNULL(DevWeigh, '') = '', v.DevWeigh, DevWeigh),
+           v.DevAddr = IFNULL(a.Addr, v.DevAddr), v.DevTel = IFNULL(a.Tel, v.DevTel), v.DevRemark = IFNULL(c.Remark, v.DevRemark), v.DevWeigh = IF(IFNULL(DevWeigh, '') = '', v.DevWeigh, DevWeigh),
            v.BankRowID = IF(IFNULL(BankRowID, '') = '', v.BankRowID, BankRowID), v.LoginID = IFNULL(LoginID, '')
      WHERE v.MRowID = MRowID AND v.SessionID = '';
 END //
