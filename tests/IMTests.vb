@@ -201,8 +201,8 @@ Public Class IMTests
         Assert.Contains("Chuyển kho thử", Enumerable.Range(0, list.RowCount).Select(Function(i) CStr(list.GetRowCellValue(i, "Memo1"))))
     End Sub
 
-    ' IT: a transfer saved, edited and saved, then edited and undone: its memo box shows the stored memo, and the next edit and save
-    ' keeps it.
+    ' IT: a transfer saved, edited and saved, then typed into and undone before leaving the box: its memo box shows the stored memo,
+    ' and the next edit and save keeps it.
     <Fact>
     Public Sub Transfer_UndoAfterASaveShowsTheStoredMemoAndTheNextSaveKeepsIt()
         Clear()
@@ -217,7 +217,7 @@ Public Class IMTests
             Session.Press(screen, "btnSave")
         End Using
         Session.Press(screen, "btnEdit")
-        Session.Enter(screen, "txtMemo2", "Bỏ đi")
+        Session.Find(Of Control)(screen, "txtMemo2").Controls.OfType(Of TextBox).Single().Text = "Bỏ đi"
         Using Session.Answer(DialogResult.Yes)
             Session.Press(screen, "btnUndo")
         End Using

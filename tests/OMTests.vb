@@ -513,8 +513,8 @@ Public Class OMTests
         Assert.Equal("T8OM", CStr(Session.Find(Of GridView)(reopened, "dgvItemM").GetRowCellValue(0, "MItemID")))
     End Sub
 
-    ' OO: a new order saved with no number shows the number the server gave it; edited and saved, then edited and undone, its memo
-    ' box shows the stored memo, and the next edit and save keeps it.
+    ' OO: a new order saved with no number shows the number the server gave it; edited and saved, then typed into and undone before leaving
+    ' the box, its memo box shows the stored memo, and the next edit and save keeps it.
     <Fact>
     Public Sub Order_ShowsItsNumberAfterSaveAndUndoShowsTheStoredMemo()
         Clear()
@@ -546,7 +546,7 @@ Public Class OMTests
         Session.Enter(screen, "txtMemo1", "Đã lưu")
         Save(screen)
         Session.Press(screen, "btnEdit")
-        Session.Enter(screen, "txtMemo1", "Bỏ đi")
+        Session.Find(Of Control)(screen, "txtMemo1").Controls.OfType(Of TextBox).Single().Text = "Bỏ đi"
         Using Session.Answer(DialogResult.Yes)
             Session.Press(screen, "btnUndo")
         End Using

@@ -223,9 +223,11 @@ Namespace DevExpress.XtraEditors
 
         ''' Under Mono a CurrencyManager stops showing a change that code makes to its current row once an edit of that row has
         ''' ended (after a save or a move), though its list still raises ItemChanged. The editor then shows each bound field of
-        ''' the current row that changed since it last looked, as the CurrencyManager does on .NET; a field that did not change
-        ''' leaves what the user typed and has not yet written.
+        ''' the current row that changed since it last looked, as the CurrencyManager does on .NET: a field that did not change
+        ''' keeps what the user chose and has not yet written. Once the row is accepted or rolled back (a save's reload, Undo),
+        ''' every box shows the row.
         Private ReadOnly _boundLists As New Dictionary(Of IBindingList, BindingManagerBase)
+        Private ReadOnly _boundTables As New Dictionary(Of BindingManagerBase, DataTable)
         Private ReadOnly _rowValues As New Dictionary(Of Binding, Object)
         Protected Overrides Sub OnBindingContextChanged(e As EventArgs)
             MyBase.OnBindingContextChanged(e)
@@ -240,7 +242,11 @@ Namespace DevExpress.XtraEditors
                 RemoveHandler p.Key.ListChanged, AddressOf BoundList_ListChanged
                 RemoveHandler p.Value.CurrentChanged, AddressOf BoundList_Moved
             Next
+            For Each t In _boundTables.Values
+                RemoveHandler t.RowChanged, AddressOf BoundTable_RowChanged
+            Next
             _boundLists.Clear()
+            _boundTables.Clear()
             _rowValues.Clear()
         End Sub
         Private Sub HookBoundLists()
@@ -256,12 +262,23 @@ Namespace DevExpress.XtraEditors
                 RememberRow(m)
             Next
         End Sub
+        Private Shared Function CurrentRow(m As BindingManagerBase) As DataRowView
+            If m.Position < 0 OrElse m.Position >= m.Count Then Return Nothing
+            Return TryCast(m.Current, DataRowView)
+        End Function
         Private Function RowValue(b As Binding, m As BindingManagerBase) As Object
             If m.Position < 0 OrElse m.Position >= m.Count Then Return Nothing
             Dim field = m.GetItemProperties().Find(b.BindingMemberInfo.BindingField, True)
             Return If(field Is Nothing, Nothing, field.GetValue(m.Current))
         End Function
         Private Sub RememberRow(m As BindingManagerBase)
+            Dim row = CurrentRow(m), table As DataTable = Nothing
+            _boundTables.TryGetValue(m, table)
+            If row IsNot Nothing AndAlso row.Row.Table IsNot table Then
+                If table IsNot Nothing Then RemoveHandler table.RowChanged, AddressOf BoundTable_RowChanged
+                AddHandler row.Row.Table.RowChanged, AddressOf BoundTable_RowChanged
+                _boundTables(m) = row.Row.Table
+            End If
             For Each b As Binding In DataBindings
                 If ManagerOf(b) Is m Then _rowValues(b) = RowValue(b, m)
             Next
@@ -274,13 +291,23 @@ Namespace DevExpress.XtraEditors
             If IsDisposed OrElse Not _boundLists.TryGetValue(CType(sender, IBindingList), m) Then Return
             If e.ListChangedType <> ListChangedType.ItemChanged Then
                 RememberRow(m)
-                Return
+            ElseIf e.NewIndex = m.Position Then
+                ReadRow(m, False)
             End If
-            If e.NewIndex <> m.Position Then Return
+        End Sub
+        Private Sub BoundTable_RowChanged(sender As Object, e As DataRowChangeEventArgs)
+            If IsDisposed OrElse (e.Action <> DataRowAction.Commit AndAlso e.Action <> DataRowAction.Rollback) Then Return
+            For Each p In _boundTables.ToArray()
+                Dim row = CurrentRow(p.Key)
+                If p.Value Is sender AndAlso row IsNot Nothing AndAlso row.Row Is e.Row Then ReadRow(p.Key, True)
+            Next
+        End Sub
+        ''' Shows the current row's fields that changed since the editor last looked, or (all) every field the box does not show.
+        Private Sub ReadRow(m As BindingManagerBase, all As Boolean)
             For Each b As Binding In DataBindings.Cast(Of Binding).ToArray()
                 If ManagerOf(b) IsNot m Then Continue For
                 Dim value = RowValue(b, m), was As Object = Nothing
-                Dim changed = _rowValues.TryGetValue(b, was) AndAlso Not SameValue(was, value)
+                Dim changed = all OrElse (_rowValues.TryGetValue(b, was) AndAlso Not SameValue(was, value))
                 _rowValues(b) = value
                 Dim shown = TypeDescriptor.GetProperties(Me).Find(b.PropertyName, True)
                 If changed AndAlso shown IsNot Nothing AndAlso Not SameValue(shown.GetValue(Me), value) Then b.ReadValue()
