@@ -253,7 +253,7 @@ Public Class APMakeTests
         group.PerformCustomButtonClick(group.CustomHeaderButtons.Cast(Of DevExpress.XtraEditors.ButtonPanel.IBaseButton).First(Function(b) "Status".Equals(b.Properties.Tag)))
         Assert.Null(Session.Thrown(Sub() Session.Press(Session.Find(Of AP_EntryBar)(screen, "EntryBar"), "btniApp")))
         Assert.Equal({"1"}, Rows("SELECT iApp FROM MM_tblOrder WHERE MRowID = 'T9MO1'"))
-        Assert.Equal("1", Session.Find(Of JS_Combo)(screen, "cmbiApp").Text)
+        Assert.Equal("1", CType(screen.GetType().GetProperty("cmbiApp", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(screen), JS_Combo).Text)
         Assert.Equal("T9MO1", Session.Find(Of Control)(OpenDoc("MO", "T9MO1"), "txtMRowID").Text)
     End Sub
 
