@@ -477,10 +477,9 @@ Public Class OMTests
         Assert.Equal(Item & " " & store2 & " 25", lines.GetRowCellValue(0, "ItemID") & " " & lines.GetRowCellValue(0, "StoreID2") & " " & CDec(lines.GetRowCellValue(0, "QtyUM1")).ToString("0.##"))
     End Sub
 
-    ' OO: an order of 40 of the product to the vendor's store, its materials worked out from the product's norm (2 of the fabric a
-    ' piece, 5% loss); saved with both, they come back on reopen.
-    <Fact>
-    Public Sub Order_SavesTheProductAndItsNormsMaterialsAndTheyComeBackOnReopen()
+    ' OO with a new order typed as the user does: 40 of the product to the vendor's store, its materials worked out from the product's
+    ' norm (2 of the fabric a piece, 5% loss); numbered id (none: the number is left to the server).
+    Private Shared Function OrderTyped(id As String) As Form
         Clear()
         Exec("INSERT IGNORE INTO CL_tblStoreList (StoreID, StoreName1, iStore) VALUES ('T8OG', 'Kho nhà gia công thử', 2)")
         Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1, UMID, UMID1, Factor, Factor1, iItem, StoreID) VALUES ('T8OM', 'Vải thử', 'MET', 'MET', 1, 1, 2, 'T8OK')")
@@ -493,7 +492,7 @@ Public Class OMTests
         JS_dtVat = Nothing
         Dim screen = Session.Open("OO")
         Session.Press(screen, "btnAdd")
-        Session.Enter(screen, "txtOrderID", "T8OO-2")
+        If id IsNot Nothing Then Session.Enter(screen, "txtOrderID", id)
         Session.Enter(screen, "slkObjectID", Vendor)
         Session.Enter(screen, "txtMemo1", "Gia công thử")
         Session.Enter(screen, "cmbStageID", "T8OS")
@@ -505,7 +504,13 @@ Public Class OMTests
         lines.SetRowCellValue(0, "QtyUM", 40D)
         lines.SetRowCellValue(0, "QtyUM1", 40D)
         Invoke(Session.Find(Of Control)(screen, "btnCalcM2"), "OnClick", EventArgs.Empty)
-        Save(screen)
+        Return screen
+    End Function
+
+    ' OO: the order saved with both its product and materials; they come back on reopen.
+    <Fact>
+    Public Sub Order_SavesTheProductAndItsNormsMaterialsAndTheyComeBackOnReopen()
+        Save(OrderTyped("T8OO-2"))
         Assert.Equal({"T8OO-2 40 T8OM 84"}, Rows("SELECT CONCAT(o.OrderID, ' ', ROUND(f.QtyUM1), ' ', m.MItemID, ' ', ROUND(m.QtyUM1)) FROM MM_tblOrder o JOIN MM_tblOrderF f ON f.MRowID = o.MRowID JOIN MM_tblOrderM m ON m.MRowID = o.MRowID WHERE o.ObjectID = '" & Vendor & "'"))
         Dim reopened = Session.Open("OO")
         Pick(reopened, "OrderID", "T8OO-2")
@@ -517,29 +522,7 @@ Public Class OMTests
     ' the box, its memo box shows the stored memo, and the next edit and save keeps it.
     <Fact>
     Public Sub Order_ShowsItsNumberAfterSaveAndUndoShowsTheStoredMemo()
-        Clear()
-        Exec("INSERT IGNORE INTO CL_tblStoreList (StoreID, StoreName1, iStore) VALUES ('T8OG', 'Kho nhà gia công thử', 2)")
-        Exec("INSERT IGNORE INTO CL_tblItemList (ItemID, ItemName1, UMID, UMID1, Factor, Factor1, iItem, StoreID) VALUES ('T8OM', 'Vải thử', 'MET', 'MET', 1, 1, 2, 'T8OK')")
-        Exec("INSERT IGNORE INTO CL_tblVatList (VatID, VatName1, VatPer) VALUES ('T8V10', 'Thuế 10% thử', 10)")
-        Exec("DELETE FROM MM_tblNormM WHERE MRowID = 'T8ON'")
-        Exec("DELETE FROM MM_tblNorm WHERE FItemID = '" & Item & "'")
-        Exec("INSERT INTO MM_tblNorm (MRowID, FItemID, iApp) VALUES ('T8ON', '" & Item & "', 3)")
-        Exec("INSERT INTO MM_tblNormM (RowID, MRowID, MItemID, LossPer, QtyUM1, iRow) VALUES ('T8ON1', 'T8ON', 'T8OM', 0, 2, 1)")
-        Exec("DELETE FROM MM_tblOrderM WHERE MItemID = 'T8OM'")
-        JS_dtVat = Nothing
-        Dim screen = Session.Open("OO")
-        Session.Press(screen, "btnAdd")
-        Session.Enter(screen, "slkObjectID", Vendor)
-        Session.Enter(screen, "txtMemo1", "Gia công thử")
-        Session.Enter(screen, "cmbStageID", "T8OS")
-        Session.Enter(screen, "cmbStoreID", "T8OG")
-        Dim lines = Session.Find(Of GridView)(screen, "dgbItemF")
-        Invoke(lines, "OnClick", EventArgs.Empty)
-        lines.SetRowCellValue(0, "FItemID", Item)
-        lines.SetRowCellValue(0, "VatID", "T8V10")
-        lines.SetRowCellValue(0, "QtyUM", 40D)
-        lines.SetRowCellValue(0, "QtyUM1", 40D)
-        Invoke(Session.Find(Of Control)(screen, "btnCalcM2"), "OnClick", EventArgs.Empty)
+        Dim screen = OrderTyped(Nothing)
         Save(screen)
         Assert.Equal(Rows("SELECT OrderID FROM MM_tblOrder WHERE ObjectID = '" & Vendor & "'"), {Session.Find(Of Control)(screen, "txtOrderID").Text})
         Session.Press(screen, "btnEdit")
