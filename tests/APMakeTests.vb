@@ -241,20 +241,40 @@ Public Class APMakeTests
         Assert.Equal({"0"}, Rows("SELECT iClosed FROM MM_tblOrder WHERE MRowID = 'T9MO1'"))
     End Sub
 
-    ' An approved order's approval taken back on its status bar: no exception, the order pending in the DB and on the screen, and the
-    ' list moves onto it again.
+    ' The status bar's btniApp sets the order's approval from its log: an order approved in the dialog stays approved; once the
+    ' approval is withdrawn there, it is pending, on the screen too, and its approver can approve it again.
     <Fact>
-    Public Sub ApprovalTakenBack_LeavesTheOrderPendingAndTheListMovesOntoIt()
+    Public Sub StatusButton_KeepsAnApprovedOrderApprovedAndAWithdrawnOnePendingForItsApprover()
         Clear()
         Order(0D, 0D)
-        Exec("UPDATE MM_tblOrder SET iApp = 3 WHERE MRowID = 'T9MO1'")
+        Exec("UPDATE MM_tblOrder SET iApp = 1 WHERE MRowID = 'T9MO1'")
+        Exec("DELETE FROM AP_tblApprovedLog WHERE MRowID = 'T9MO1'")
+        Exec("DELETE FROM AD_tblApproval WHERE MRowID = 'T9MOA1'")
+        Exec("INSERT INTO AD_tblApproval (MRowID, BranchID, TransID, UserID, iLevel) VALUES ('T9MOA1', '" & JS_BranchID & "', 'MO', 'ADMIN', 1)")
         Dim screen = OpenDoc("MO", "T9MO1")
         Dim group = CType(screen.GetType().GetProperty("JS_GroupControl1", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(screen), DevExpress.XtraEditors.GroupControl)
         group.PerformCustomButtonClick(group.CustomHeaderButtons.Cast(Of DevExpress.XtraEditors.ButtonPanel.IBaseButton).First(Function(b) "Status".Equals(b.Properties.Tag)))
-        Assert.Null(Session.Thrown(Sub() Session.Press(Session.Find(Of AP_EntryBar)(screen, "EntryBar"), "btniApp")))
+        Dim bar = Session.Find(Of AP_EntryBar)(screen, "EntryBar")
+        Dim offered As Boolean = False
+        Dim decide = Sub(choice As String)
+                         OnDialog(Of AP_frmApproval)(Sub(f)
+                                                         offered = Session.Find(Of JS_RadioGroup)(f, "optApp").Properties.Items(If(choice = "AP", 0, 2)).Enabled
+                                                         Session.Enter(f, "optApp", choice)
+                                                         Session.Press(f, "btnPrint")
+                                                     End Sub, Sub() Session.Press(bar, "btnApproval"))
+                     End Sub
+        decide("AP")
+        Session.Press(bar, "btniApp")
+        Assert.Equal({"3"}, Rows("SELECT iApp FROM MM_tblOrder WHERE MRowID = 'T9MO1'"))
+        decide("RL")
+        Assert.True(offered)
+        Assert.Null(Session.Thrown(Sub() Session.Press(bar, "btniApp")))
         Assert.Equal({"1"}, Rows("SELECT iApp FROM MM_tblOrder WHERE MRowID = 'T9MO1'"))
         Assert.Equal("1", CType(screen.GetType().GetProperty("cmbiApp", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(screen), JS_Combo).Text)
         Assert.Equal("T9MO1", Session.Find(Of Control)(OpenDoc("MO", "T9MO1"), "txtMRowID").Text)
+        decide("AP")
+        Assert.True(offered)
+        Assert.Equal({"3"}, Rows("SELECT iApp FROM MM_tblOrder WHERE MRowID = 'T9MO1'"))
     End Sub
 
     ' The print menu's item cards (AP_frmItemCard, IBC.M) of an order: the ticked product line prints with the order's number.

@@ -401,7 +401,7 @@ Public Class SMTests
     End Sub
 
     ' The invoice takes the lines of the sales note typed in, priced and discounted as on the note (10%: 40 off 400); saved, it comes
-    ' back on reopen. Its VAT invoice (InvVat) prints its number and its own line, at 0% VAT, for the note's 360. The customer's
+    ' back on reopen, its list row with the line's amount. Its VAT invoice (InvVat) prints its number and its own line, at 0% VAT, for the note's 360. The customer's
     ' account picked with the bank button, then Sửa + Lưu, keeps both the account and the weight saved with the invoice.
     <Fact>
     Public Sub Invoice_SavesTheTypedNotesLinesAndPrintsThemOnItsVatInvoice()
@@ -423,6 +423,8 @@ Public Class SMTests
         Save(screen)
         Dim reopened = Session.Open("SV")
         Pick(reopened, "Memo1", "T7 hóa đơn")
+        Dim list = Session.Find(Of GridView)(reopened, "dgvList")
+        Assert.Equal(400D, CDec(list.GetRowCellValue(list.FocusedRowHandle, "OrglAmt")))
         Assert.Equal(Item & " 4 400 40 360", String.Join(" ", {"ItemID", "QtyUM", "OrglAmt", "OrglAmtDis", "OrglAmtAftVat"}.Select(Function(f) Cell(reopened, "dgvItem", f))))
         Print(reopened, "FRGAINV01")
         Assert.Equal({"0000711 Hàng thử 360 0 360"}, Rows("SELECT CONCAT(InvNo, ' ', Remark1, ' ', ROUND(BaseAmtBefVat), ' ', ROUND(BaseAmtVat), ' ', ROUND(BaseAmtAftVat)) FROM `z" & JS_OutputName & "_GA_tmpInvoice1`"))

@@ -124,39 +124,36 @@ BEGIN
      WHERE a.MRowID = MRowID ORDER BY a.iRowID;
 END //
 
--- An approval step (iAppSave 1 approve, 0 withdraw, -1 reject) on the document, logged; the document's iApp (1 pending, 2 in
--- approval, 3 approved) follows: approved once an approver of the top level of AD_tblApproval has approved, pending on a
--- rejection or when no approval stands.
+-- An approval step (iAppSave 1 approve, 0 withdraw, -1 reject) on the document, logged; the document's iApp then follows its
+-- log (AP_spApprovedLog_Set).
 CREATE PROCEDURE AP_spApprovedLog_Save(IN TransID VARCHAR(10), IN MRowID VARCHAR(20), IN BranchID VARCHAR(10), IN iAppSave TINYINT,
     IN TaskText VARCHAR(500), IN AssignTo VARCHAR(20), IN CreatorID VARCHAR(20))
 BEGIN
-    DECLARE t VARCHAR(64);
-    DECLARE topLevel, doneLevel INT;
     INSERT INTO AP_tblApprovedLog (TransID, MRowID, BranchID, iApp, TaskText, AssignTo, CreatorID)
     VALUES (IFNULL(TransID, ''), MRowID, IFNULL(BranchID, ''), IFNULL(iAppSave, 0), IFNULL(TaskText, ''), IFNULL(AssignTo, ''), IFNULL(CreatorID, ''));
+    CALL AP_spApprovedLog_Set(TransID, BranchID, MRowID);
+END //
+
+-- Sets the document's iApp (1 pending, 2 in approval, 3 approved) from its approval log (btniApp, and each step): approved once
+-- an approver of the top level of AD_tblApproval has approved (each approver's last step counts), or when the type needs no
+-- approval (AD_tblTransSetup.IsApp off); pending when the last step was a rejection or no approval stands.
+CREATE PROCEDURE AP_spApprovedLog_Set(IN TransID VARCHAR(10), IN BranchID VARCHAR(10), IN MRowID VARCHAR(20))
+BEGIN
+    DECLARE t VARCHAR(64);
+    DECLARE topLevel, doneLevel, lastApp INT;
     SELECT MAX(p.iLevel) INTO topLevel FROM AD_tblApproval p WHERE p.TransID = TransID;
     SELECT MAX(IFNULL((SELECT MAX(p.iLevel) FROM AD_tblApproval p WHERE p.TransID = TransID AND p.UserID = l.CreatorID), 0)) INTO doneLevel
       FROM AP_tblApprovedLog l
      WHERE l.MRowID = MRowID AND l.iApp = 1
        AND l.iRowID = (SELECT MAX(z.iRowID) FROM AP_tblApprovedLog z WHERE z.MRowID = l.MRowID AND z.CreatorID = l.CreatorID);
+    SELECT l.iApp INTO lastApp FROM AP_tblApprovedLog l WHERE l.MRowID = MRowID ORDER BY l.iRowID DESC LIMIT 1;
     SELECT m.TblName INTO t FROM AP_tblEntryMap m WHERE m.TransID = TransID;
     IF t IS NOT NULL THEN
         SET @AP_sql = CONCAT('UPDATE `', t, '` e SET e.iApp = ? WHERE e.MRowID = ?');
-        SET @AP_a = CASE WHEN IFNULL(iAppSave, 0) < 0 OR doneLevel IS NULL THEN 1 WHEN doneLevel >= IFNULL(topLevel, 0) THEN 3 ELSE 2 END,
+        SET @AP_a = CASE WHEN NOT IFNULL((SELECT s.IsApp FROM AD_tblTransSetup s WHERE s.TransID = TransID), TRUE) THEN 3
+                         WHEN lastApp < 0 OR doneLevel IS NULL THEN 1 WHEN doneLevel >= IFNULL(topLevel, 0) THEN 3 ELSE 2 END,
             @AP_m = MRowID;
         PREPARE AP_stmt FROM @AP_sql; EXECUTE AP_stmt USING @AP_a, @AP_m; DEALLOCATE PREPARE AP_stmt;
-    END IF;
-END //
-
--- Takes the document's approval back: it is pending again (iApp 1).
-CREATE PROCEDURE AP_spApprovedLog_Set(IN TransID VARCHAR(10), IN BranchID VARCHAR(10), IN MRowID VARCHAR(20))
-BEGIN
-    DECLARE t VARCHAR(64);
-    SELECT m.TblName INTO t FROM AP_tblEntryMap m WHERE m.TransID = TransID;
-    IF t IS NOT NULL THEN
-        SET @AP_sql = CONCAT('UPDATE `', t, '` e SET e.iApp = 1 WHERE e.MRowID = ?');
-        SET @AP_m = MRowID;
-        PREPARE AP_stmt FROM @AP_sql; EXECUTE AP_stmt USING @AP_m; DEALLOCATE PREPARE AP_stmt;
     END IF;
 END //
 

@@ -84,7 +84,8 @@ DELIMITER //
 -- The notes, returns and invoices (SI, ST, SV) that Where picks (alias G; TransID is the asking screen's: a screen's Where keeps to
 -- its own kind, a picker's to the documents it takes, e.g. a return's to the notes), with the fields their headers bind (the debt,
 -- invoice and customs dates the document's when none is kept, as the screens set them; iInvoiced once an invoice SV takes a line;
--- iHadSV, the box "billed" and the lists' default find "iHadSV <= 1": 0 no line billed by an SV, 1 some lines, 2 every line).
+-- iHadSV, the box "billed" and the lists' default find "iHadSV <= 1": 0 no line billed by an SV, 1 some lines, 2 every line;
+-- OrglAmt and BaseAmt: the sums of the document's own lines, a note's or an invoice's).
 -- The lines' accounts and the debt's second account are not kept apart yet: they come as the note's.
 CREATE PROCEDURE SM_spDelivery_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
@@ -108,8 +109,8 @@ BEGIN
         'IFNULL(v.InvBuyer, '''') AS InvBuyer, IFNULL(v.InvMode, '''') AS InvMode, IFNULL(v.InvRemark, '''') AS InvRemark, ',
         'IFNULL(v.CusNo, '''') AS CusNo, IFNULL(v.CusDate, e.DocumentDate) AS CusDate, IFNULL(v.CusNationID, '''') AS CusNationID, IFNULL(v.CusText, '''') AS CusText, ',
         'IFNULL(v.CusItem, '''') AS CusItem, IFNULL(v.CusTruck, '''') AS CusTruck, ',
-        '(SELECT IFNULL(SUM(d.OrglAmt), 0) FROM SM_tblDeliveryItem d WHERE d.MRowID = e.MRowID) AS OrglAmt, ',
-        '(SELECT IFNULL(SUM(d.BaseAmt), 0) FROM SM_tblDeliveryItem d WHERE d.MRowID = e.MRowID) AS BaseAmt ',
+        '(SELECT IFNULL(SUM(d.OrglAmt), 0) FROM SM_tblDeliveryItem d WHERE d.MRowID = e.MRowID) + (SELECT IFNULL(SUM(i.OrglAmt), 0) FROM SM_tblInvoiceItem i WHERE i.MRowID = e.MRowID) AS OrglAmt, ',
+        '(SELECT IFNULL(SUM(d.BaseAmt), 0) FROM SM_tblDeliveryItem d WHERE d.MRowID = e.MRowID) + (SELECT IFNULL(SUM(i.BaseAmt), 0) FROM SM_tblInvoiceItem i WHERE i.MRowID = e.MRowID) AS BaseAmt ',
         'FROM GA_tblEntry e JOIN SM_tblDelivery s ON s.MRowID = e.MRowID LEFT JOIN GA_tblEntryDev v ON v.MRowID = e.MRowID AND v.SessionID = '''' ',
         'LEFT JOIN CL_tblObjectList o ON o.ObjectID = e.ObjectID) G ',
         IFNULL(`Where`, ''), ' ORDER BY G.DocumentDate, G.DocumentID');
