@@ -126,6 +126,7 @@ Public Class WM_clsNormSI
 				.Msg = "Một số sản phẩm không có nguyên liệu sử dụng. Anh/Chị vui lòng nhập đầy đủ."
 				.Data = dt
 				.ShowDialog()
+				.Dispose()
 			End With
 			Return False
 		Else
