@@ -139,6 +139,7 @@ Public Class WM_clsNormSO
                 .Msg = "Một số sản phẩm không có nguyên liệu sử dụng. Anh/Chị vui lòng nhập đầy đủ.",
                 .Data = Tb}
             _Frm.ShowDialog()
+            _Frm.Dispose()
             Return False
         Else
             Return True
