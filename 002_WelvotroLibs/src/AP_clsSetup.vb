@@ -62,7 +62,7 @@ Public Class AP_clsSetup
                 DecQty = CByte(objTbl.Rows(0)("DecQty"))
                 DecUnit = CByte(objTbl.Rows(0)("DecUnit"))
                 DecDecimal = JS_Funs.JS_IsNull(objTbl.Rows(0)("DecDecimal"), ".")
-                DecGroup = JS_Funs.JS_IsNull(objTbl.Rows(0)("DecGroup"), ".")
+                DecGroup = JS_Funs.JS_IsNull(objTbl.Rows(0)("DecGroup"), ",")
                 SignatureH = CSng(objTbl.Rows(0)("SignatureH"))
                 iApp = CByte(objTbl.Rows(0)("iApp"))
                 iInvVatE = CByte(objTbl.Rows(0)("iInvVatE"))
