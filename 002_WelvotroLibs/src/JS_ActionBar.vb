@@ -662,11 +662,11 @@ Public Class JS_ActionBar
         Try
             RaiseEvent ClickUndo(btnUndo, e)
             ' If the handler left the form in an editing status, the bar drops it back itself.
-            ' Position above 0 gives status 1. Position 0, the first row or an empty source, gives
+            ' Position 0 or above, any shown row, gives status 1. An empty source gives
             ' status 0.
             If PaForm.iStatus > 1 Then
                 Try
-                    If naviData.Position > 0 Then
+                    If naviData.Position >= 0 Then
                         PaForm.iStatus = 1
                     Else
                         PaForm.iStatus = 0
@@ -687,7 +687,7 @@ Public Class JS_ActionBar
         End Try
         ' Close is re-enabled whenever Undo is still enabled or the form is still editing, so the
         ' user always keeps a way out of the screen.
-        If btnUndo.Enabled OrElse PaForm.iStatus > 1 Then btnClose.Enabled = True
+        If btnUndo.Enabled OrElse (PaForm IsNot Nothing AndAlso PaForm.iStatus > 1) Then btnClose.Enabled = True
     End Sub
     Private Sub btnSave_Click(sender As Object, e As EventArgs) Handles btnSave.Click
         On Error GoTo L1
@@ -720,6 +720,7 @@ L1:
         ' only when there is no form or the form is still in an editing status, meaning the save
         ' was denied or failed. After a successful save the status change has already set the
         ' buttons.
+        If Err.Number <> 0 Then JS_MsgBox(Err.Description, MsgBoxStyle.YesNo, JS_MsgImage.Warning, JS_MsgButton.CancelOnly)
         If PaForm Is Nothing OrElse PaForm.iStatus > 1 Then
             btnSave.Enabled = IsEnable
         End If
