@@ -41,6 +41,8 @@ Public Class JS_BandLayout
         ' empty grid rather than the previous layout.
         BandGrid.Columns.Clear()
         BandGrid.Bands.Clear()
+        BandGrid.GroupSummary.Clear()
+        BandGrid.SortInfo.Clear()
         BandGrid.GridID = GridID
         If dtGrid.Rows.Count <= 0 Then Exit Sub
         ' CreateGrid must run before CreateCol, because CreateCol reads OptionsBehavior.ReadOnly
@@ -59,6 +61,7 @@ Public Class JS_BandLayout
         For Each drCol As DataRow In dtGridColu.Rows
             Me.CreateCol(drCol)
         Next
+        BandGrid.OptionsView.AllowCellMerge = IsMerge
         ' This runs after all columns exist because it looks up the ColCount column by name.
         Me.CreateCount(dtGrid.Rows(0))
         BandGrid.HideBand()
@@ -158,7 +161,7 @@ Public Class JS_BandLayout
     ''' <remarks></remarks>
     Private Sub CreateCount(row As DataRow)
         'Add footer Count
-        If row("IsCount") AndAlso BandGrid.Columns.Item(row("ColCount")) IsNot Nothing Then
+        If row("IsCount") AndAlso (JS_IsNull(row("ColCount"), "").Equals("") OrElse BandGrid.Columns.Item(row("ColCount")) IsNot Nothing) Then
             Dim itemCount As New GridGroupSummaryItem
             With itemCount
                 .SummaryType = DevExpress.Data.SummaryItemType.Count
@@ -473,6 +476,7 @@ Public Class JS_BandLayout
         If reCol Then
             For i = Me.BandGrid.Columns.Count - 1 To 0 Step -1
                 If JS_IsNull(Me.BandGrid.Columns(i).Tag, "").Equals("DateCol") Then
+                    RemoveGroupSummary(Me.BandGrid.Columns(i))
                     Me.BandGrid.Columns.RemoveAt(i)
                 End If
             Next
@@ -562,6 +566,7 @@ Public Class JS_BandLayout
         If reCol Then
             For i = Me.BandGrid.Columns.Count - 1 To 0 Step -1
                 If JS_IsNull(Me.BandGrid.Columns(i).Tag, "").Equals("Dynamic") Then
+                    RemoveGroupSummary(Me.BandGrid.Columns(i))
                     Me.BandGrid.Columns.RemoveAt(i)
                 End If
             Next
@@ -660,6 +665,13 @@ Public Class JS_BandLayout
         Me.BandGrid.GroupSummary.Add(itemSum)
         Me.BandGrid.Columns(col.Name).Summary.Add(columnSum)
     End Sub
+    Private Sub RemoveGroupSummary(ByVal col As GridColumn)
+        For j = Me.BandGrid.GroupSummary.Count - 1 To 0 Step -1
+            If CType(Me.BandGrid.GroupSummary(j), GridGroupSummaryItem).ShowInGroupColumnFooter Is col Then
+                Me.BandGrid.GroupSummary.RemoveAt(j)
+            End If
+        Next
+    End Sub
 #Region "Variables - Properties"
     'Hàm bắt sự kiện nút bấm
     Private Sub btnEdit_ButtonClick(sender As System.Object, e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs)
@@ -732,7 +744,7 @@ Public Class JS_BandLayout
     Private Sub prgr_CustomDisplayText(sender As Object, e As Controls.CustomDisplayTextEventArgs)
         ' A zero value, numeric or text, shows as blank. Any other value gets a "%" appended to
         ' its text.
-        If New Object() {0, "0", "%", "0%"}.Contains(e.Value) Then
+        If New Object() {0, "0", "%", "0%"}.Contains(e.Value) OrElse (IsNumeric(e.Value) AndAlso CDbl(e.Value) = 0) Then
             e.DisplayText = ""
         Else
             e.DisplayText += "%"
