@@ -30,6 +30,8 @@ Public Class JS_BandedLayout
         ' Clearing first lets Layout run again on the same grid. CreateCol later adds widths to
         ' BandFixed and BandScroll, so the bands must be reset before columns are created.
         BandedGrid.Columns.Clear()
+        BandedGrid.GroupSummary.Clear()
+        BandedGrid.SortInfo.Clear()
         BandedGrid.Bands.Clear()
         BandedGrid.BandAdd()
 
@@ -75,7 +77,7 @@ Public Class JS_BandedLayout
             .HorzScrollVisibility = ScrollVisibility.Auto
             .IndicatorWidth = 40
             '====CREATE GRID SUMMARY THIS
-            If CBool(_Row("IsCount")) AndAlso .Columns(_Row("ColCount")) IsNot Nothing Then
+            If CBool(_Row("IsCount")) AndAlso .Columns.Count > 0 AndAlso (JS_IsNull(_Row("ColCount"), "").Equals("") OrElse .Columns(_Row("ColCount")) IsNot Nothing) Then
 
                 Dim item As New GridGroupSummaryItem
                 With item
@@ -347,6 +349,11 @@ Public Class JS_BandedLayout
             ' Only columns tagged "DateCol" are removed.
             For i As Integer = BandedGrid.Columns.Count - 1 To 0 Step -1
                 If JS_IsNull(BandedGrid.Columns(i).Tag, "").Equals("DateCol") Then
+                    For j As Integer = BandedGrid.GroupSummary.Count - 1 To 0 Step -1
+                        If String.Equals(BandedGrid.GroupSummary(j).FieldName, BandedGrid.Columns(i).FieldName) Then
+                            BandedGrid.GroupSummary.RemoveAt(j)
+                        End If
+                    Next
                     BandedGrid.Columns.RemoveAt(i)
                 End If
             Next
