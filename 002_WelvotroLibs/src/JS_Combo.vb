@@ -43,7 +43,7 @@ Public Class JS_Combo
             If GetType(Data.DataTable).IsInstanceOfType(Properties.DataSource) Then
                 Dim dt As DataTable = TryCast(Properties.DataSource, DataTable)
                 If dt IsNot Nothing Then
-                    ' Rows.Find depends on the primary key set when this table was first assigned
+                    ' Rows.Find depends on the primary key set when this table was assigned
                     ' through DataSource.
                     Return dt.Rows.Find(KeyID)
                 Else
@@ -96,12 +96,12 @@ Public Class JS_Combo
             If Me.Properties.DataSource Is Nothing Then
                 ColumnLoad()
                 MenuItemAdd()
-                ' ColumnLoad runs first because it may set ValueMember to the first column. The
-                ' primary key then uses that column, which is what GetRowByKeyValue needs for
-                ' Rows.Find.
-                If GetType(DataTable).IsInstanceOfType(value) AndAlso value IsNot Nothing Then
-                    value.PrimaryKey = New DataColumn() {value.Columns(Properties.ValueMember)}
-                End If
+            End If
+            ' ColumnLoad runs first because it may set ValueMember to the first column. The
+            ' primary key then uses that column, which is what GetRowByKeyValue needs for
+            ' Rows.Find.
+            If GetType(DataTable).IsInstanceOfType(value) AndAlso value IsNot Nothing Then
+                value.PrimaryKey = New DataColumn() {value.Columns(Properties.ValueMember)}
             End If
             Properties.DataSource = value
         End Set
@@ -216,7 +216,9 @@ Public Class JS_Combo
             If e.KeyCode = Keys.V Then
                 Me.EditValue = Clipboard.GetText()
             ElseIf e.KeyCode = Keys.C Then
-                Clipboard.SetText(Me.EditValue)
+                If Me.EditValue IsNot Nothing AndAlso Not String.IsNullOrEmpty(Me.EditValue.ToString()) Then
+                    Clipboard.SetText(Me.EditValue.ToString())
+                End If
             End If
         Else
             If e.KeyCode = Keys.Delete Then
@@ -237,8 +239,9 @@ Public Class JS_Combo
             ElseIf e.KeyCode = Keys.F6 Then
                 ' The configuration editor opens only when JS_Common.JS_IsWelvotro is true.
                 If Not JS_Common.JS_IsWelvotro Then Exit Sub
-                Dim FrmEdit As New AP_ComboEditor With {.ComboID = ComboID}
-                FrmEdit.ShowDialog()
+                Using FrmEdit As New AP_ComboEditor With {.ComboID = ComboID}
+                    FrmEdit.ShowDialog()
+                End Using
             End If
         End If
     End Sub
