@@ -194,7 +194,7 @@ Public Class JS_ComboX
 
         ' Format settings apply only when ColFormat is not empty. ColType 3 is a date, 2 is a
         ' right-aligned number, and any other value is a custom format.
-        If Not row.Item("ColFormat").Equals("") Then
+        If Not IsDBNull(row.Item("ColFormat")) AndAlso Not row.Item("ColFormat").Equals("") Then
             Select Case row.Item("ColType")
                 Case 3 'yyyy mm dd
                     Col1.FormatType = FormatType.DateTime
@@ -291,8 +291,9 @@ Public Class JS_ComboX
             ' The combo definition editor opens only when JS_IsWelvotro is true.
             If Not JS_Common.JS_IsWelvotro Then Return
 
-            Dim f As New AP_ComboEditor With {.ComboID = ComboID}
-            f.ShowDialog()
+            Using f As New AP_ComboEditor With {.ComboID = ComboID}
+                f.ShowDialog()
+            End Using
 
         End If
     End Sub
@@ -383,12 +384,13 @@ Public Class JS_MemoText
                 ' The remark editor is not opened from a box that sits on AP_Remark itself, so
                 ' it cannot open itself again.
                 If Not FindForm().Name.Equals("AP_Remark") Then
-                    Dim f As New AP_Remark() With {.Remark = Text}
-                    ' The text changes only when the dialog returns OK. The key still goes on
-                    ' to the base handler afterwards.
-                    If f.ShowDialog() = DialogResult.OK Then
-                        Text = f.Remark
-                    End If
+                    Using f As New AP_Remark() With {.Remark = Text}
+                        ' The text changes only when the dialog returns OK. The key still goes on
+                        ' to the base handler afterwards.
+                        If f.ShowDialog() = DialogResult.OK Then
+                            Text = f.Remark
+                        End If
+                    End Using
                 End If
             End If
         End If
