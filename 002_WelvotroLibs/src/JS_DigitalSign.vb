@@ -24,8 +24,8 @@ Public Class JS_DigitalSign
             JS_Funs.JS_MsgBox("USB Token not found", MsgBoxStyle.Information, JS_MsgImage.Warning, JS_MsgButton.OKOnly)
             Return False
         End If
-        ' PinCode must not be Nothing here, and GetCertInfo must have filled in both token names.
-        If PinCode.Equals("") = False AndAlso ProviderName <> "" AndAlso KeyContainerName <> "" Then
+        ' GetCertInfo must have filled in both token names.
+        If String.IsNullOrEmpty(PinCode) = False AndAlso ProviderName <> "" AndAlso KeyContainerName <> "" Then
             Const PROV_RSA_FULL As Integer = 1
             Dim securePinCode As SecureString = GetSecurePin()
             Dim options As New CspParameters(PROV_RSA_FULL, ProviderName, KeyContainerName, New CryptoKeySecurity, securePinCode)
@@ -62,11 +62,15 @@ Public Class JS_DigitalSign
                     End If
                 End If
             Next
+            store.Close()
             If certificate Is Nothing Then
+                rsaProvider.Dispose()
                 JS_Funs.JS_MsgBox("USB Token not found", MsgBoxStyle.Information, JS_MsgImage.Warning, JS_MsgButton.OKOnly)
                 Return False
             End If
-            If SignWithThisCert(certificate) = True Then
+            Dim signed As Boolean = SignWithThisCert(certificate)
+            rsaProvider.Dispose()
+            If signed = True Then
                 Return True
             End If
         Else
@@ -76,9 +80,8 @@ Public Class JS_DigitalSign
         End If
     End Function
     ''' <summary>
-    ''' Stops at the first certificate whose private key reads as an RSA CSP key. The token names
-    ''' are set only when that key is on a hardware device, otherwise they keep their earlier
-    ''' values.
+    ''' Stops at the first certificate whose private key reads as an RSA CSP key on a hardware
+    ''' device and sets the token names from it; otherwise they keep their earlier values.
     ''' </summary>
     Public Function GetCertInfo() As Boolean
         Dim store As New X509Store(StoreLocation.CurrentUser)
@@ -88,7 +91,7 @@ Public Class JS_DigitalSign
             If cert.HasPrivateKey Then
                 Try
                     Dim rsaPrivateKey = TryCast(cert.PrivateKey, RSACryptoServiceProvider)
-                    If rsaPrivateKey Is Nothing Then Continue For
+                    If rsaPrivateKey Is Nothing OrElse Not rsaPrivateKey.CspKeyContainerInfo.HardwareDevice Then Continue For
                     If rsaPrivateKey.CspKeyContainerInfo.HardwareDevice Then
                         KeyContainerName = rsaPrivateKey.CspKeyContainerInfo.UniqueKeyContainerName
                         ProviderName = rsaPrivateKey.CspKeyContainerInfo.ProviderName
@@ -98,9 +101,11 @@ Public Class JS_DigitalSign
                     ' may be inaccessible but we don't care if we can't even see it
                     Continue For
                 End Try
+                store.Close()
                 Return True
             End If
         Next
+        store.Close()
         Return False
     End Function
     Private Function GetSecurePin() As SecureString
@@ -118,15 +123,17 @@ Public Class JS_DigitalSign
     End Function
     Private Function SignWithThisCert(ByVal cert As X509Certificate2) As Boolean
         Dim bRet As Boolean = False
+        Dim reader As iTextSharp.text.pdf.PdfReader = Nothing
+        Dim os As IO.FileStream = Nothing
         Try
             Dim certParser As New Org.BouncyCastle.X509.X509CertificateParser
             Dim otherCertChain() = {certParser.ReadCertificate(cert.RawData)}
             'Key nay cua minh
             Dim externalSignature As iTextSharp.text.pdf.security.IExternalSignature = New iTextSharp.text.pdf.security.X509Certificate2Signature(cert, "SHA-256")
 
-            Dim reader As New iTextSharp.text.pdf.PdfReader(PdfFileName1)
+            reader = New iTextSharp.text.pdf.PdfReader(PdfFileName1)
             ' FileMode.Create overwrites PdfFileName2 if it exists.
-            Dim os As New IO.FileStream(PdfFileName2, IO.FileMode.Create)
+            os = New IO.FileStream(PdfFileName2, IO.FileMode.Create)
             ' A null version character keeps the PDF version of the input file.
             Dim stamper As iTextSharp.text.pdf.PdfStamper = iTextSharp.text.pdf.PdfStamper.CreateSignature(reader, os, vbNullChar)
 
@@ -151,6 +158,8 @@ Public Class JS_DigitalSign
             iTextSharp.text.pdf.security.MakeSignature.SignDetached(appearance, externalSignature, otherCertChain, Nothing, Nothing, Nothing, 0, iTextSharp.text.pdf.security.CryptoStandard.CMS)
             bRet = True
         Catch ex As Exception
+            If os IsNot Nothing Then os.Close()
+            If reader IsNot Nothing Then reader.Close()
             JS_Funs.JS_MsgBox(ex.Message, MsgBoxStyle.Information, JS_MsgImage.Warning, JS_MsgButton.OKOnly)
         End Try
         Return bRet

@@ -139,6 +139,10 @@ Namespace iTextSharp.text.pdf
             CollectPages(Item(Dict(Trailer("Root")), "Pages"), New HashSet(Of Integer))
         End Sub
 
+        ''' <summary>The file was read whole when the reader was made, so there is nothing to release.</summary>
+        Public Sub Close()
+        End Sub
+
         Public ReadOnly Property NumberOfPages As Integer
             Get
                 Return Pages.Count
