@@ -13,6 +13,7 @@ Public Class JS_Excel
     Private Property SessionID As String
     ''' <summary>Return danh sách sheet (Table)</summary>
     Public Function ListSheetGet() As DataTable
+        If Spreadsheet IsNot Nothing Then Spreadsheet.Dispose()
         Spreadsheet = New SpreadsheetControl
         Spreadsheet.LoadDocument(ExcelFile)
         Dim workbook As IWorkbook = Spreadsheet.Document
@@ -32,6 +33,7 @@ Public Class JS_Excel
             Dim tblName As String = "z" & JS_OutputName & "_" & sheet
             Try
                 Dim tbl As DataTable = DataGet(sheet)
+                If tbl Is Nothing Then Continue For
                 ' Order matters: column names are saved, then read back to create the table, then
                 ' rows go into it. A False result stops the remaining sheets, while an exception
                 ' only shows its message and moves on.
@@ -61,6 +63,7 @@ Public Class JS_Excel
             exporter.Export()
         Catch ex As Exception
             MsgBox(ex.Message)
+            Return Nothing
         End Try
         Return result
     End Function
