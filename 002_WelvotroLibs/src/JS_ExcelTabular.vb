@@ -26,8 +26,8 @@ Public Class JS_ExcelTabular
         ' DataExp directly.
         If DataExp Is Nothing Then Return
 
+        Dim oExcel As Object = Nothing
         Try
-            Dim oExcel
             oExcel = CreateExcel()
             With oExcel
                 ' Excel stays hidden while it is filled and is shown only at the end.
@@ -53,6 +53,12 @@ Public Class JS_ExcelTabular
         Catch ex As Exception
             JS_Funs.JS_MsgBox(ex.Message, MsgBoxStyle.Exclamation, JS_MsgImage.Warning, JS_MsgButton.OKOnly)
         Finally
+            If oExcel IsNot Nothing Then
+                oExcel.DisplayAlerts = False
+                oExcel.Quit()
+                Marshal.ReleaseComObject(oExcel)
+                oExcel = Nothing
+            End If
         End Try
     End Sub
 
@@ -129,7 +135,7 @@ Public Class JS_ExcelTabular
                 If DataExp.Columns(ci).DataType.Name.Equals("Boolean") Then
                     ' Booleans are written as 1 or 0 so they match the "0" number format that
                     ' Header gives Boolean columns.
-                    .Cells(_Row + 2, ci + 1) = IIf(DataExp.Rows(_Row)(ci), 1, 0)
+                    .Cells(_Row + 2, ci + 1) = If(IsDBNull(DataExp.Rows(_Row)(ci)), DataExp.Rows(_Row)(ci), IIf(DataExp.Rows(_Row)(ci), 1, 0))
                 Else
                     ' Sheet row 1 holds the headings, so data row 0 goes to sheet row 2, and
                     ' column index 0 goes to sheet column 1.
