@@ -327,10 +327,10 @@ Public Class JS_FindBar
                         ' Only these values produce "Field=0" or "Field=1". Anything else is
                         ' blanked.
                         Select Case _Value
-                            Case 0, "False"
+                            Case "0", "False"
                                 ls_fld = _Field
                                 ls_fld = ls_fld & "=0"
-                            Case 1, "True"
+                            Case "1", "True"
                                 ls_fld = _Field
                                 ls_fld = ls_fld & "=1"
                             Case Else
@@ -459,6 +459,7 @@ NoValue:
             If Not btnSelected.Visible Then Exit Sub
             RaiseEvent SelectedClick(sender, e)
         ElseIf e.KeyCode = Keys.F8 Then
+            dgvList.CloseEditor()
             Find()
         End If
     End Sub
@@ -545,6 +546,7 @@ NoValue:
                 With New AP_FindBarEditor
                     .FindID = FindID
                     .ShowDialog()
+                    .Dispose()
                 End With
                 ' The setup may have changed in the editor, so the fields are reloaded and the
                 ' defaults applied again.
@@ -563,6 +565,7 @@ NoValue:
                     If .ShowDialog() = Windows.Forms.DialogResult.OK Then
                         RaiseEvent MenuItemClick(sender, e)
                     End If
+                    .Dispose()
                 End With
             Case "Update"
                 ' Uses the same dialog as import. Handlers tell the two apart by the sender's Tag.
@@ -571,6 +574,7 @@ NoValue:
                     If .ShowDialog() = Windows.Forms.DialogResult.OK Then
                         RaiseEvent MenuItemClick(sender, e)
                     End If
+                    .Dispose()
                 End With
             Case Else
                 ' Items added through MenuItemAdd are passed to the host.
