@@ -207,7 +207,7 @@ Public Module JS_Funs
         ' too.
         sRet = Replace(sRet, ChrW(9), ", ", , , CompareMethod.Text)
         sRet = Replace(sRet, ".;", "; ", , , CompareMethod.Text)
-        Do Until sRet.IndexOf("  ") <= 0 : sRet = Replace(sRet, "  ", " ", , , CompareMethod.Text) : Loop
+        Do Until sRet.IndexOf("  ") < 0 : sRet = Replace(sRet, "  ", " ", , , CompareMethod.Text) : Loop
         Return sRet.ToString
     End Function
     Public Function JS_NewID() As String
