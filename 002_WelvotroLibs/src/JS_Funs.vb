@@ -299,6 +299,9 @@ Public Class JS_DocSoVN
                 GroupEven = CDec(Number.ToString(Globalization.CultureInfo.InvariantCulture).Substring(0, Number.ToString(Globalization.CultureInfo.InvariantCulture).IndexOf(".")))
                 GroupOdd = JS_Round(Number - GroupEven, 2)
             End If
+        Else
+            GroupEven = 0
+            GroupOdd = 0
         End If
 
         Dim str As String = GroupEven.ToString("0")
