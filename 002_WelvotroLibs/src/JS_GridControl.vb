@@ -40,6 +40,16 @@ Public Class JS_GridControl
         AddHandler ToolTipController1.GetActiveObjectInfo, AddressOf Cell_GetActiveObjectInfo
     End Sub
 
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso ToolTipController1 IsNot Nothing Then
+            RemoveHandler ToolTipController1.GetActiveObjectInfo, AddressOf Cell_GetActiveObjectInfo
+            If MyBase.ToolTipController Is ToolTipController1 Then MyBase.ToolTipController = Nothing
+            ToolTipController1.Dispose()
+            ToolTipController1 = Nothing
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
 
     Protected Overrides Sub RegisterAvailableViewsCore(ByVal collection As DevExpress.XtraGrid.Registrator.InfoCollection)
         ' Base registration first keeps the stock views available.
@@ -132,7 +142,7 @@ Public Class JS_GridControl
             ' GetDataRow gives a row only when the source is a DataTable or DataView.
             Dim dr As DataRow = view.GetDataRow(hi.RowHandle)
             If dr.HasErrors Then Exit Sub
-            If dr(CellHintCol1).Equals("") Then Exit Sub
+            If dr.IsNull(CellHintCol1) OrElse dr(CellHintCol1).Equals("") Then Exit Sub
             Dim o2 As Object = hi.HitTest.ToString & hi.RowHandle.ToString
 
             t = New DevExpress.Utils.ToolTipControlInfo(0, dr.Item(CellHintCol1))
