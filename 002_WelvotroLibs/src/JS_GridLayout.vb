@@ -79,6 +79,8 @@ Public Class JS_GridLayout
         ' Columns are cleared before the check below, so an unknown GridID leaves the view with no
         ' columns.
         GridView.Columns.Clear()
+        GridView.GroupSummary.Clear()
+        GridView.SortInfo.Clear()
         GridView.GridID = GridID
 
         'Load Grid
@@ -88,6 +90,7 @@ Public Class JS_GridLayout
         For Each dr As DataRow In dtGridColu.Rows
             CreateCol(dr)
         Next
+        GridView.OptionsView.AllowCellMerge = IsMerge
         ' Runs after all columns exist so the ColCount column can be found by name.
         CreateCount(dtGrid.Rows(0))
     End Sub
@@ -105,7 +108,7 @@ Public Class JS_GridLayout
         GridView.Columns(colName).Summary.Add(SummaryItemType.Max, GridView.Columns(colName).FieldName)
     End Sub
     Private Sub CreateCount(ByVal row As DataRow)
-        If CBool(row("IsCount")) AndAlso GridView.Columns(row("ColCount")) IsNot Nothing Then
+        If CBool(row("IsCount")) AndAlso (JS_Funs.JS_IsNull(row("ColCount"), "").Equals("") OrElse GridView.Columns(CStr(row("ColCount"))) IsNot Nothing) Then
 
             Dim gsiCount As New GridGroupSummaryItem()
             With gsiCount
@@ -156,7 +159,7 @@ Public Class JS_GridLayout
             .HorzScrollVisibility = ScrollVisibility.Auto
             If .IsRowHeader Then .IndicatorWidth = 40
             If Not row("IsCount") Then Exit Sub
-            If .Columns.ColumnByName(CStr(row("ColCount"))) Is Nothing Then Exit Sub
+            If .Columns.ColumnByName(CStr(JS_Funs.JS_IsNull(row("ColCount"), ""))) Is Nothing Then Exit Sub
             Dim gsiCount As New GridGroupSummaryItem()
             With gsiCount
                 .SummaryType = SummaryItemType.Count
@@ -456,6 +459,9 @@ Public Class JS_GridLayout
             ' columns tagged "DateCol" are removed.
             For index As Integer = GridView.Columns.Count - 1 To 0 Step -1
                 If JS_Funs.JS_IsNull(GridView.Columns(index).Tag, "").Equals("DateCol") Then
+                    For gIndex As Integer = GridView.GroupSummary.Count - 1 To 0 Step -1
+                        If GridView.GroupSummary(gIndex).FieldName = GridView.Columns(index).FieldName Then GridView.GroupSummary.RemoveAt(gIndex)
+                    Next
                     GridView.Columns.RemoveAt(index)
                 End If
             Next
@@ -634,7 +640,7 @@ Public Class JS_GridLayout
     ''' text of 45 becomes 45%.
     ''' </summary>
     Private Sub prgr_CustomDisplayText(ByVal sender As Object, ByVal e As CustomDisplayTextEventArgs)
-        If {0, "0", "%", "0%"}.Contains(e.Value) Then
+        If {0, "0", "%", "0%"}.Contains(e.Value) OrElse (IsNumeric(e.Value) AndAlso CDbl(e.Value) = 0) Then
             e.DisplayText = ""
         Else
             e.DisplayText &= "%"
