@@ -154,9 +154,8 @@ Imports DevExpress.XtraEditors.Controls
         Dim iSumval As Decimal
         If Me.OptionsSelection.MultiSelect = True AndAlso Me.OptionsSelection.MultiSelectMode = DevExpress.XtraGrid.Views.Grid.GridMultiSelectMode.CellSelect Then
             Dim form As Object = Me.GridControl.FindForm()
-            ' Leaving here also skips MyBase.RaiseSelectionChanged below.
-            If Not TypeOf form Is DevExpress.XtraEditors.XtraForm Then Return
-            If Not form Is Nothing Then
+            ' Only an XtraForm host is summed; MyBase.RaiseSelectionChanged below always runs.
+            If TypeOf form Is DevExpress.XtraEditors.XtraForm AndAlso Not form Is Nothing Then
                 ' SetSum is late bound on the MDI parent. Only cells of unbound Decimal columns
                 ' are summed.
                 Dim Js_form As Object = form.MdiParent
@@ -537,7 +536,7 @@ Imports DevExpress.XtraEditors.Controls
     Private Sub MenuLoad()
         ' MenuID falls back to GridID. The database is queried at most once per view, even when it
         ' returns no rows, so later MenuID changes are not reloaded.
-        If MenuID.Equals("") Then MenuID = JS_Funs.JS_IsNull(GridID, "")
+        If String.IsNullOrEmpty(MenuID) Then MenuID = JS_Funs.JS_IsNull(GridID, "")
         If JS_Funs.JS_IsNull(MenuID, "").Equals("") Then Return
         If IsMenuLoaded Then Return
         Dim Js_com As JS_SqlSvr = JS_Common.JS_SVR
@@ -593,7 +592,7 @@ Imports DevExpress.XtraEditors.Controls
                     ' Delete is refused when iLocked is above DeliLocked. Example: with DeliLocked
                     ' = 1, a row with iLocked = 2 gets a row error and stays, while iLocked = 1 is
                     ' deleted.
-                    If r("iLocked") > Me.DeliLocked Then
+                    If JS_Funs.JS_IsNull(r("iLocked"), 0) > Me.DeliLocked Then
                         If JS_Common.JS_LangID.Equals("EG") Then
                             r.RowError = "This row was locked: Deny delete"
                         Else
@@ -615,6 +614,7 @@ Imports DevExpress.XtraEditors.Controls
 
                     End If
                 End With
+                frm_del.Dispose()
             Case "mnuDel3"
                 If Me.OptionsBehavior.ReadOnly Then Return
                 If Me.OptionsBehavior.Editable = False Then Return
@@ -627,7 +627,7 @@ Imports DevExpress.XtraEditors.Controls
                 For n As Integer = 0 To Me.RowCount - 1
                     Dim Row As DataRow = Me.GetDataRow(n)
                     If Row.Table.Columns.Contains("iLocked") Then
-                        If Row("iLocked") > Me.DeliLocked Then
+                        If JS_Funs.JS_IsNull(Row("iLocked"), 0) > Me.DeliLocked Then
                             If JS_Common.JS_LangID.Equals("EG") Then
                                 Row.RowError = "This row was locked: Deny delete"
                             Else
@@ -638,8 +638,11 @@ Imports DevExpress.XtraEditors.Controls
                     End If
                 Next
                 If IsLocked Then Return
+                Dim bMulti As Boolean = Me.OptionsSelection.MultiSelect
+                Me.OptionsSelection.MultiSelect = True
                 Me.SelectAll()
                 Me.DeleteSelectedRows()
+                Me.OptionsSelection.MultiSelect = bMulti
             '2.1 Sao chep dong
             Case "mnuCopy1"
                 CopyRow(sender, 1)
@@ -664,6 +667,7 @@ Imports DevExpress.XtraEditors.Controls
                         JS_Funs.JS_OpenFile(.FileName)
                     End If
                 End With
+                dlgSave.Dispose()
             Case "mnuPdf"
                 Dim dlgSave As New SaveFileDialog
                 With dlgSave
@@ -674,6 +678,7 @@ Imports DevExpress.XtraEditors.Controls
                         JS_Funs.JS_OpenFile(.FileName)
                     End If
                 End With
+                dlgSave.Dispose()
             Case "mnuPrt"
                 Me.GridControl.ShowPrintPreview()
             '4. Hide column
@@ -683,6 +688,7 @@ Imports DevExpress.XtraEditors.Controls
                 frm.GridID = Me.GridID
                 frm.GridView = Me
                 frm.ShowDialog()
+                frm.Dispose()
             Case "mnuHide"
                 'Hide column
                 Dim frm As New AP_GridHide
@@ -696,6 +702,7 @@ Imports DevExpress.XtraEditors.Controls
                         JS_Funs.JS_ShowAlert(Me.GridControl.FindForm, "Thiết lập ẩn/hiện cột chỉ có hiệu lực cho phiên làm việc kế tiếp.", "Thông báo . . .")
                     End If
                 End If
+                frm.Dispose()
             Case "mnuCell"
                 CopyDown()
             Case "mnuSum"
@@ -854,8 +861,12 @@ Imports DevExpress.XtraEditors.Controls
         Dim n As Integer = Me.FocusedRowHandle
         Dim r As DataRow
         r = Me.GetDataRow(n)
+        Dim vals As Object() = r.ItemArray
         Tb.Rows.Remove(r)
+        r = Tb.NewRow
+        r.ItemArray = vals
         Tb.Rows.InsertAt(r, n + 1)
+        r.AcceptChanges()
     End Sub
     Public Sub SetFocusedCell()
         If Me.FocusedColumn Is Nothing Then Return
