@@ -16,6 +16,9 @@ Public Class JS_ImportExcel
         ' Stops at the first sheet that fails; tables saved for earlier sheets stay in place.
         For Each SName In SheetName
             Dim dt As DataTable = DataGet(SName)
+            If dt Is Nothing Then
+                Return False
+            End If
             Dim TName As String = "z" & JS_Common.JS_OutputName & "_" & SName
             '删除已经存在的临时表
             If Not TableDel(SName) Then
@@ -131,12 +134,14 @@ Public Class JS_ImportExcel
             .CommandText = "SELECT * FROM [" & _SheetName & "]"
         End With
         Dim da As New OleDbDataAdapter(cm)
-        ' On a read error the message is shown and the empty or partly filled table is still
-        ' returned.
+        ' On a read error the message is shown and Nothing is returned.
         Try
             da.Fill(dt)
         Catch ex As Exception
             MsgBox(ex.Message)
+            Return Nothing
+        Finally
+            If cm.Connection IsNot Nothing Then cm.Connection.Close()
         End Try
 
         Return dt
@@ -158,6 +163,8 @@ Public Class JS_ImportExcel
         Catch ex As Exception
             JS_Funs.JS_MsgBox(ex.Message, MsgBoxStyle.Critical, JS_MsgImage.Warning, JS_MsgButton.OKOnly)
             Return Nothing
+        Finally
+            OleC.Close()
         End Try
 
     End Function
