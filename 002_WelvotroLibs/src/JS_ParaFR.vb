@@ -119,6 +119,7 @@ Public Class JS_ParaFR
         CostID = ""
         PRTypeID = ""
         StageID = ""
+        TransID = ""
         EntryID = ""
         POID = ""
         SOID = ""
