@@ -235,7 +235,8 @@ Public Class JS_Search
                 ' A paste is set directly, without the key check the Text setter applies.
                 MyBase.EditValue = Clipboard.GetText()
             ElseIf e.KeyCode = Keys.C Then
-                Clipboard.SetText(CStr(MyBase.EditValue))
+                Dim s As String = Convert.ToString(MyBase.EditValue)
+                If s <> "" Then Clipboard.SetText(s)
             End If
         Else
             If e.KeyCode = Keys.Delete Then
