@@ -222,12 +222,13 @@ Public Class JS_SearchX
                 IsRefresh = False
                 RaiseEvent AftRefresh()
             ElseIf e.KeyCode = Keys.F6 Then 'Chỉnh Grid
-                Dim fGricol As New AP_GridColu
-                With fGricol
-                    .GridID = GridID
-                    .GridView = GridView
-                    .ShowDialog()
-                End With
+                Using fGricol As New AP_GridColu
+                    With fGricol
+                        .GridID = GridID
+                        .GridView = GridView
+                        .ShowDialog()
+                    End With
+                End Using
             End If
         End If
     End Sub
