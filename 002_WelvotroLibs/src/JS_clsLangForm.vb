@@ -77,7 +77,7 @@ Public Class JS_clsLangForm
                         End If
                     Next
                 ElseIf TypeOf ocntrol Is DevExpress.XtraBars.Navigation.TabPane Then
-                    For Each ocntrol2 As XtraTabPage In ocntrol.Pages
+                    For Each ocntrol2 As Object In ocntrol.Pages
                         If _IsGet Then LangGet2(ocntrol2, lcContName) Else LangSet2(ocntrol2, lcContName)
                         LangLoop(ocntrol2, _IsGet)
                     Next
