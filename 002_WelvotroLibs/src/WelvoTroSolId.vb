@@ -9,7 +9,7 @@ Public Module JS_InWords
         '---------
         Dim sCurr As String
         If pCurrency.Equals("VND") = True Then
-            sCurr = IIf(iLen = 1, "đồng", "VND")
+            sCurr = "VND"
         ElseIf pCurrency.Equals("USD") = True Then
             sCurr = IIf(iLen = 1, "đô la Mỹ", "USD")
         ElseIf pCurrency.Equals("EUR") = True Then
@@ -140,10 +140,10 @@ Public Module JS_InWords
                     iLuiVit = IIf(iLuiVit = 0, 3, iLuiVit)
                     '*** Vong nhom chinh
                     While _STT >= 0
-                        ' Each pass takes the next group from the left and pads it to three
-                        ' digits; the leading group is only iLuiVit wide. For 1234567 the
-                        ' groups are "001", "234", "567".
-                        _Dau = CInt(Microsoft.VisualBasic.Right(Microsoft.VisualBasic.Left(_StrSo, iNhom * 3 + iLuiVit), IIf(iNhom = 0, iLuiVit, 3))).ToString("000")
+                        ' Each pass takes the next group from the left as three characters;
+                        ' the leading group is only iLuiVit wide and is padded with blanks.
+                        ' For 1234567 the groups are "  1", "234", "567".
+                        _Dau = CInt(Microsoft.VisualBasic.Right(Microsoft.VisualBasic.Left(_StrSo, iNhom * 3 + iLuiVit), IIf(iNhom = 0, iLuiVit, 3))).ToString(If(iNhom = 0, "", "000")).PadLeft(3)
                         '*** Tang _Lang = 4 de khong doi "lăm" ra "năm" cho tien te
                         If _Lang <> 1 Then
                             ' For English, the first group is read with _Lang 4, the last with
@@ -353,7 +353,7 @@ Public Module JS_InWords
                     ' group.
                     _Lang = 2
                 Else
-                    Item = Item & " "
+                    If hang <> 2 Then Item = Item & " "
                 End If
             Else
                 If hang = 2 And chiso = 1 Then
@@ -388,9 +388,14 @@ Public Class JS_Word
     Private Function OpenWord()
         Dim objWord
         objWord = CreateObject("Word.Application")
-        With objWord.Documents
-            .Open(FileName:=DocFile, ConfirmConversions:=False, ReadOnly:=False, AddToRecentFiles:=False, PasswordDocument:="", PasswordTemplate:="", Revert:=False, WritePasswordDocument:="", WritePasswordTemplate:="", Format:=0, XMLTransform:="")
-        End With
+        Try
+            With objWord.Documents
+                .Open(FileName:=DocFile, ConfirmConversions:=False, ReadOnly:=False, AddToRecentFiles:=False, PasswordDocument:="", PasswordTemplate:="", Revert:=False, WritePasswordDocument:="", WritePasswordTemplate:="", Format:=0, XMLTransform:="")
+            End With
+        Catch
+            objWord.Quit()
+            Throw
+        End Try
         Return objWord
     End Function
     Public Function WordWrite() As String
@@ -443,7 +448,7 @@ Done:
         ' Word is not quit. It is made visible with the saved copy as the active document, so
         ' later edits go to the copy. On any failure ErrTran shows the message and jumps here,
         ' leaving the result as "".
-        oW.Visible = True
+        If oW IsNot Nothing Then oW.Visible = True
         oW = Nothing
         Exit Function
 ErrTran:
