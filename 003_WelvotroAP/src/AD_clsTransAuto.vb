@@ -183,6 +183,8 @@ Public Class AD_clsTransAuto
             FixedID2 = ID1
 
         Catch ex As Exception
+            FixedID1 = TransID & EntryDate.ToString("yyMM") & "-"
+            FixedID2 = TransID & EntryDate.ToString("yyMM") & "-"
             JS_MsgBox(ex.Message, MsgBoxStyle.OkOnly, JS_MsgImage.Error_, JS_MsgButton.OK)
         Finally
         End Try
