@@ -36,7 +36,11 @@ Public Class AD_clsTransCode
     ''' </summary>
     Public Sub GetNextID(_Number As Integer)
 
-        If _Number <= 1 Then GetNextID()
+        If _Number <= 1 Then
+            GetNextID()
+        Else
+            GetFixedID()
+        End If
         SetManualID(_Number)
 
     End Sub
@@ -84,7 +88,7 @@ Public Class AD_clsTransCode
     ''' 4, number 25 and FixedID "AB-" give "AB-0025", or "0025AB-" when IsFront is set.
     ''' </summary>
     Private Sub SetManualID(_number As String)
-        Dim newID As String = StrDup(LenNo - _number.Length, "0")
+        Dim newID As String = StrDup(Math.Max(0, LenNo - _number.Length), "0")
         newID += _number
 
         If IsFront Then
