@@ -134,8 +134,9 @@ Public Class AP_Branch
                     Listed.iSelected = 1
                 End If
             Else
-                Listed.iSelected = 1
+                If Me.txtID.Text.Equals("<Listed>") Then Listed.iSelected = 2 Else Listed.iSelected = 1
             End If
+            .Dispose()
         End With
     End Sub
 End Class
