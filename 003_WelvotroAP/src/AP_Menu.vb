@@ -9,8 +9,8 @@ Imports Welvotro.Libs
 Public Module AP_Menu
 
     ''' <summary>
-    ''' The four fixed codes below open their forms directly, without the AllowGet check that every
-    ''' other menu code goes through.
+    ''' Three of the fixed codes below open their forms directly, without the AllowGet check that
+    ''' every other menu code goes through.
     ''' </summary>
     Public Sub MenuMdi(allow As JS_MenuAllow)
         Select Case allow.MenuID
@@ -23,14 +23,18 @@ Public Module AP_Menu
                     .Show()
                 End With
             Case "CNN"
+                With allow
+                    .UserID = JS_Common.JS_LoginID
+                    .BranchID = JS_Common.JS_BranchID
+                    .AllowGet()
+                    If Not .IsRun Then
+                        JS_Funs.JS_MsgBox("Anh/Chị không có quyền sử dụng chức năng này.", MsgBoxStyle.OkOnly, JS_MsgImage.Warning, JS_MsgButton.OK)
+                        Exit Sub
+                    End If
+                End With
                 Dim frm As New AD.AD_frmDataList
                 With frm
                     .MenuAllow = allow
-                    ' The data list always gets add, edit and delete rights, whatever flags
-                    ' arrived in allow.
-                    .MenuAllow.IsAdd = True
-                    .MenuAllow.IsEdit = True
-                    .MenuAllow.IsDel = True
                     .MdiParent = Libs.JS_Common.JS_MainForm
                     .Show()
                 End With
@@ -170,8 +174,9 @@ Public Module AP_Menu
             ' Only types whose direct base is JS_Form are taken. Forms derived through another
             ' form class are skipped.
             If tp1.BaseType Is GetType(JS_Form) Then
+                Dim frm As JS_Form = Nothing
                 Try
-                    Dim frm As JS_Form = TryCast(Activator.CreateInstance(Type.GetType(tp1.FullName)), JS_Form)
+                    frm = TryCast(Activator.CreateInstance(Type.GetType(tp1.FullName)), JS_Form)
                     With frm.Lang
                         .GetText(frm)
                         ' A failed delete or save stops the whole export, and the remaining forms
@@ -187,6 +192,8 @@ Public Module AP_Menu
                     frm.Close()
                 Catch ex As Exception
 
+                Finally
+                    If frm IsNot Nothing Then frm.Dispose()
                 End Try
 
             End If
