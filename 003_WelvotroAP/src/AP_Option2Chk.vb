@@ -116,17 +116,17 @@ Public Class AP_Option2Chk
             ' ticked). Any other value, including 0, becomes option 1 unticked.
             Select Case value
                 Case 2
-                    Me.opt.EditValue = CByte(2)
                     Me.chk.Checked = False
+                    Me.opt.EditValue = CByte(2)
                 Case 3
-                    Me.opt.EditValue = CByte(1)
                     Me.chk.Checked = True
+                    Me.opt.EditValue = CByte(1)
                 Case 4
-                    Me.opt.EditValue = CByte(2)
                     Me.chk.Checked = True
+                    Me.opt.EditValue = CByte(2)
                 Case Else
-                    Me.opt.EditValue = CByte(1)
                     Me.chk.Checked = False
+                    Me.opt.EditValue = CByte(1)
             End Select
 
         End Set
