@@ -57,6 +57,7 @@ Public Class AP_PivotLayout
         ' The Tag holds the PivotID this menu was built for, and the editor reads it back from
         ' here.
         ContextMenuStrip1.Tag = PivotID
+        ContextMenuStrip1.Items.Clear()
         Dim mnu0 = New ToolStripMenuItem, mnuCopy = New ToolStripMenuItem, mnuPrint = New ToolStripMenuItem
         With mnu0
             .Name = "mnuEdit" : .Text = "Biên tập Pivot Grid"
@@ -83,14 +84,17 @@ Public Class AP_PivotLayout
         ' Items are matched by Name, so these cases must match the names set in CreateMenu.
         Select Case sender.Name
             Case "mnuEdit"
-                Dim F = New AP_frmPivotGridEditor
-                With F
-                    .PivotID = ContextMenuStrip1.Tag
-                    .PivotGrid = PivotGrid
-                    .ShowDialog()
-                End With
+                Using F = New AP_frmPivotGridEditor
+                    With F
+                        .PivotID = ContextMenuStrip1.Tag
+                        .PivotGrid = PivotGrid
+                        .ShowDialog()
+                    End With
+                End Using
             Case "mnuPrt"
                 PivotGrid.ShowPrintPreview()
+            Case Else
+                RaiseEvent MenuClick(sender, e)
         End Select
     End Sub
 
