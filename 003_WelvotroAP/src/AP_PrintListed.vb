@@ -24,7 +24,7 @@ Partial Public Class AP_PrintListed
     End Property
     Public Property IsAllowEdit() As DevExpress.XtraEditors.Controls.TextEditStyles
         Get
-            Return CInt(txtID.Properties.TextEditStyle = DevExpress.XtraEditors.Controls.TextEditStyles.HideTextEditor)
+            Return txtID.Properties.TextEditStyle
         End Get
         Set(ByVal value As DevExpress.XtraEditors.Controls.TextEditStyles)
             txtID.Properties.TextEditStyle = value
@@ -171,7 +171,7 @@ Partial Public Class AP_PrintListed
     End Sub
 
     Private Sub Find()
-        Dim f As New AP_frmPrintListed
+        Using f As New AP_frmPrintListed
         With f
             .Listed = Listed
             If .ShowDialog = System.Windows.Forms.DialogResult.OK Then
@@ -185,10 +185,12 @@ Partial Public Class AP_PrintListed
                     Listed.iSelected = 1
                 End If
             Else
-                ' Cancelling the dialog falls back to single-code mode.
-                Listed.iSelected = 1
+                ' Cancelling the dialog keeps a chosen list; otherwise it falls back to single-code
+                ' mode.
+                If txtID.Text.Equals("<Listed>") Then Listed.iSelected = 2 Else Listed.iSelected = 1
             End If
         End With
+        End Using
     End Sub
 
 End Class
