@@ -161,7 +161,7 @@ Public Class AP_QtyCalc
                             .Item(QtyUM3) = JS_Round(CDec(.Item(QtyUM3)), .Item("iDecUM3"))
                             If .Item(QtyUM1) = 0 Then
                                 If .Item("Factor3") > 0 Then
-                                    .Item(QtyUM1) = JS_Round(CDec(.Item(QtyUM3) / .Item("Factor3")), .Item("iDecUM3"))
+                                    .Item(QtyUM1) = JS_Round(CDec(.Item(QtyUM3) / .Item("Factor3")), .Item("iDecUM1"))
                                 Else
                                     .Item(QtyUM1) = 0
                                 End If
