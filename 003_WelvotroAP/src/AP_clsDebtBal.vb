@@ -92,7 +92,7 @@ Public Class AP_clsDebtBal
             .SqlParaAdd("@TransID", _TransID)
             .SqlParaAdd("@MRowID", _EntryID)
             .SqlParaAdd("@Date1", New Date(2010, 1, 1))
-            .SqlParaAdd("@Date2", New Date(2020, 12, 31))
+            .SqlParaAdd("@Date2", Date.MaxValue.Date)
             Return .ExecNonTrans
         End With
     End Function
