@@ -47,6 +47,11 @@ Public Class AP_clsEntryBar
         If (Not myTable Is Nothing) AndAlso myTable.Rows.Count > 0 Then
             EntryRow = myTable.Rows(0)
         Else
+            If myTable Is Nothing Then
+                myTable = New DataTable
+                myTable.Columns.Add("DocumentID")
+                myTable.Columns.Add("CreatorID")
+            End If
             EntryRow = myTable.NewRow
         End If
         JS_FixNull(EntryRow)
