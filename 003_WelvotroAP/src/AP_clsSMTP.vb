@@ -29,7 +29,7 @@ Public Class AP_clsSMTP
             Return Rsl
         End If
 
-        If Me.Recipient.Address.Equals("") Then Return Rsl
+        If String.IsNullOrEmpty(Me.Recipient.Address) Then Return Rsl
 
         Try
             Dim Msg As MailMessage = New MailMessage() With {
@@ -101,7 +101,7 @@ Public Class AP_clsSMTP
     Private Function Send(_Msg As MailMessage) As Boolean
         Dim Rsl As Boolean = False
         Try
-            Dim SmtpClient As Net.Mail.SmtpClient = New Net.Mail.SmtpClient() With {
+            Using SmtpClient As Net.Mail.SmtpClient = New Net.Mail.SmtpClient() With {
                 .Host = Me.Sender.Host,
                 .Port = Me.Sender.Port,
                 .EnableSsl = Me.Sender.IsSSL,
@@ -110,8 +110,9 @@ Public Class AP_clsSMTP
                 .Credentials = New System.Net.NetworkCredential(Me.Sender.Address, Me.Sender.PassText)
                 }
 
-            SmtpClient.Send(_Msg)
-            Rsl = True
+                SmtpClient.Send(_Msg)
+                Rsl = True
+            End Using
         Catch ex As Exception
             Call Welvotro.SVR.Libs.JS_LogText(ex.Message)
         End Try
