@@ -6,7 +6,7 @@ Public Class AP_clsSender
     Public Property Address As String = ""
     Public Property PassText As String = ""
     Public Property Host As String = ""
-    Public Property Port As Integer = 487
+    Public Property Port As Integer = 587
     Public Property IsSSL As Boolean = True
     Public Property AcctType As Byte = 0
     Public Property IsAutoType As Boolean = True
