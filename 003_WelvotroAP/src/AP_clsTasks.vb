@@ -105,9 +105,8 @@ Public Class AP_clsTasks
         If TaskBind.Position < 0 Then
             TaskPosition = TaskAdd()
         Else
-            ' Position is used as a table index, so the binding must show rows in table order with
-            ' no sort or filter.
-            TaskPosition = TaskData.Rows(TaskBind.Position)
+            ' The binding's current item is used, so the row matches the selected one in the view.
+            TaskPosition = CType(TaskBind.Current, DataRowView).Row
             If TaskPosition.RowState = DataRowState.Deleted OrElse TaskPosition.RowState = DataRowState.Detached Then
                 ' Removes deleted rows so the retry lands on a live row; this also commits every
                 ' other pending change in TaskData.
