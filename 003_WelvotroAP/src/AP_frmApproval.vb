@@ -17,7 +17,7 @@ Public Class AP_frmApproval
     End Function
     Private Sub ShowMsgForm()
         If Entry.ParaFR.MRowID.Equals("") Then Return
-        Dim frm As New AP_frmMsg
+        Using frm As New AP_frmMsg
         With frm
             .PRowID = ""
             .MenuID = Entry.ParaFR.MenuID
@@ -28,6 +28,7 @@ Public Class AP_frmApproval
             .CreatorID = Entry.ParaFR.CreatorID
             .ShowDialog()
         End With
+        End Using
     End Sub
     Private Sub Me_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         txtTaskText.Focus()
