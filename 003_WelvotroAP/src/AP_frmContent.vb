@@ -95,7 +95,7 @@ Public Class AP_frmContent
         nudiRowID.Width = 0
     End Sub
     Private Sub btnGet_Click(sender As Object, e As EventArgs) Handles btnGet.Click
-        Dim oFrm As AP_frmContentGet = New AP_frmContentGet
+        Using oFrm As AP_frmContentGet = New AP_frmContentGet
         With oFrm
             .TransID = Content.TransID
             .MRowID2 = Content.MRowID
@@ -105,6 +105,7 @@ Public Class AP_frmContent
                 DataLoad()
             End If
         End With
+        End Using
     End Sub
 
     Private Sub btnSave_Click(sender As Object, e As EventArgs) Handles btnSave.Click
