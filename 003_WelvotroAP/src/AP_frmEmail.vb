@@ -69,9 +69,11 @@ Public Class AP_frmEmail
     End Sub
 
     Private Function BefSend() As Boolean
-        ' Sending stops only when the recipient grid has no rows at all; the recipient tab is then
+        ' Sending stops when no recipient row has an address; the recipient tab is then
         ' shown with the message.
-        If dgvRecipient.RowCount <= 0 Then
+        ' Ends the edits first, so an address just typed in counts.
+        RecipientList.AcceptChanges()
+        If RecipientList.Select("Address <> ''").Length = 0 Then
             With JS_Common.JS_Msg
                 .Msg1 = "Anh/Chị chưa nhập địa chỉ email nhận."
                 .Msg2 = "Please input Recipient list"
