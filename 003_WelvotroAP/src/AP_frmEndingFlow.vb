@@ -535,7 +535,11 @@ Public Class AP_frmEndingFlow
 
     Private Sub btnHRM05_Click(sender As Object, e As EventArgs) Handles btnHRM05.Click
         lblStep.Text = "HRM05"
-        Dim mMenuAllow As New JS_MenuAllow With {.MenuID = "HT92", .MenuName = ""}
+        Dim mMenuAllow As New JS_MenuAllow With {.MenuID = "HT92", .MenuName = "", .UserID = JS_Common.JS_LoginID, .BranchID = BranchID}
+        mMenuAllow.AllowGet()
+        If Not mMenuAllow.IsAdd Then
+            Call JS_Funs.JS_MsgBox("Anh/Chị không có quyền sử dụng chức năng này.") : Exit Sub
+        End If
         Dim frm As New HT.HT_frmViewCheck2 With {.MenuAllow = mMenuAllow}
         frm.ShowDialog(JS_Common.JS_MainForm)
     End Sub
