@@ -60,6 +60,7 @@ Public Class AP_frmFileAttach
           Next
 
           JS_WaitFormShow()
+          Try
           ' Only a single download is opened with its default program. Several files are saved
           ' without being opened.
           If dgvList.GetSelectedRows.Count > 1 Then
@@ -74,7 +75,9 @@ Public Class AP_frmFileAttach
             FtpInfo.DownloadFile(_SelectFolder.SelectedPath, _FileName)
             System.Diagnostics.Process.Start(LocalFilePath(_SelectFolder.SelectedPath, _FileName))
           End If
-          JS_WaitFormClose()
+          Finally
+            JS_WaitFormClose()
+          End Try
         End If
       End With
     Catch ex As Exception
@@ -108,6 +111,7 @@ Public Class AP_frmFileAttach
 
         If _OpenDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
           JS_WaitFormShow()
+          Try
 
           Dim _Files As String() = _OpenDialog.FileNames
           For Each FileName As String In _Files
@@ -116,7 +120,9 @@ Public Class AP_frmFileAttach
 
           ' The list is reloaded once, after all chosen files are sent.
           dgcList.DataSource = .GetFileList
-          JS_WaitFormClose()
+          Finally
+            JS_WaitFormClose()
+          End Try
         End If
 
       End With
@@ -254,10 +260,10 @@ Public Class AP_frmFileAttach
 
   Private Sub dgvList_PopupMenuShowing(sender As Object, e As PopupMenuShowingEventArgs) Handles dgvList.PopupMenuShowing
     If (TypeOf e.Menu Is GridViewMenu) Then
-      e.Menu.Items.Add(New DevExpress.Utils.Menu.DXMenuItem("Download", AddressOf ToolDownLoad_Click, My.Resources.download_16x16))
-      e.Menu.Items.Add(New DevExpress.Utils.Menu.DXMenuItem("Upload", AddressOf ToolUpload_Click, My.Resources.up_16x16))
-      e.Menu.Items.Add(New DevExpress.Utils.Menu.DXMenuItem("ReName", AddressOf ToolRenameFile_Click, My.Resources.edit_16x16))
-      e.Menu.Items.Add(New DevExpress.Utils.Menu.DXMenuItem("Delete", AddressOf ToolDeleteFile_Click, My.Resources.deletelist2_16x16))
+      If MenuAllow.IsPrt Then e.Menu.Items.Add(New DevExpress.Utils.Menu.DXMenuItem("Download", AddressOf ToolDownLoad_Click, My.Resources.download_16x16))
+      If MenuAllow.IsAdd Then e.Menu.Items.Add(New DevExpress.Utils.Menu.DXMenuItem("Upload", AddressOf ToolUpload_Click, My.Resources.up_16x16))
+      If MenuAllow.IsEdit Then e.Menu.Items.Add(New DevExpress.Utils.Menu.DXMenuItem("ReName", AddressOf ToolRenameFile_Click, My.Resources.edit_16x16))
+      If MenuAllow.IsDel Then e.Menu.Items.Add(New DevExpress.Utils.Menu.DXMenuItem("Delete", AddressOf ToolDeleteFile_Click, My.Resources.deletelist2_16x16))
       e.Menu.Items.Add(New DevExpress.Utils.Menu.DXMenuItem("Refresh", AddressOf ToolRefresh_Click, My.Resources.refresh_16x16))
     End If
   End Sub
@@ -295,6 +301,7 @@ Public Class AP_frmFileAttach
     Rename()
   End Sub
   Private Sub ToolDeleteFile_Click(sender As Object, e As EventArgs)
+    If JS_MsgBox("Anh chị có chắc muốn xóa những file đang chọn???", MsgBoxStyle.OkCancel, JS_MsgImage.Information, JS_MsgButton.Button1) = Windows.Forms.DialogResult.Cancel Then Exit Sub
     Delete()
   End Sub
   Private Sub ToolRefresh_Click(sender As Object, e As EventArgs)
