@@ -169,6 +169,10 @@ Public Class AP_frmItemSum2
         Dim sItemID = CType(_Row("ItemID"), String)
         Dim sColorID = CType(_Row("ColorID"), String)
         Dim sSizeID = CType(_Row("SizeID"), String)
+        Dim sItemName = JS_Funs.JS_IsNull(_Row.Field(Of String)("ItemName"), "")
+        Dim sUMID1 = JS_Funs.JS_IsNull(_Row.Field(Of String)("UMID1"), "")
+        Dim sUMID2 = JS_Funs.JS_IsNull(_Row.Field(Of String)("UMID2"), "")
+        Dim sFactor1 = _Row.Field(Of Decimal?)("Factor1")
         Dim Qty1 As Decimal = _Row("QtyUM1")
         Dim Qty2 As Decimal = _Row("QtyUM2")
         Dim Qty1S As Decimal = _Row("QtyUM1S")
@@ -195,13 +199,22 @@ Public Class AP_frmItemSum2
         Dim qr = From row As DataRow In ItemData
                  Let RowID = JS_Funs.JS_IsNull(row.Field(Of String)("RowID"), "")
                  Let ItemID = JS_Funs.JS_IsNull(row.Field(Of String)(FldItemID), "")
+                 Let ItemName = JS_Funs.JS_IsNull(row.Field(Of String)(FldItemName), "")
                  Let ColorID = JS_Funs.JS_IsNull(row.Field(Of String)(FldColorID), "")
                  Let SizeID = JS_Funs.JS_IsNull(row.Field(Of String)(FldSizeID), "")
+                 Let UMID1 = JS_Funs.JS_IsNull(row.Field(Of String)(FldUMID1), "")
+                 Let UMID2 = JS_Funs.JS_IsNull(row.Field(Of String)(FldUMID2), "")
+                 Let RowFactor1 = row.Field(Of Decimal?)("Factor1")
+                 Let iDecUM1 = row.Field(Of Byte?)("iDecUM1").GetValueOrDefault()
+                 Let iDecUM2 = row.Field(Of Byte?)("iDecUM2").GetValueOrDefault()
                  Let QtyUM1 = JS_Funs.JS_IsNull(row.Field(Of Decimal?)(FldQtyUM1), 0)
                  Let QtyUM2 = JS_Funs.JS_IsNull(row.Field(Of Decimal?)(FldQtyUM2), 0)
-                 Where ItemID.Equals(sItemID) AndAlso
-                       {"", "ZZZ", sColorID}.Contains(ColorID) AndAlso
-                       {"", "ZZZ", sSizeID}.Contains(SizeID)
+                 Where QtyUM1 <> 0 AndAlso ItemID.Equals(sItemID) AndAlso ItemName.Equals(sItemName) AndAlso
+                       ColorID.Equals(JS_Funs.JS_IsNull(sColorID, "")) AndAlso
+                       SizeID.Equals(JS_Funs.JS_IsNull(sSizeID, "")) AndAlso
+                       UMID1.Equals(sUMID1) AndAlso UMID2.Equals(sUMID2) AndAlso
+                       Nullable.Equals(RowFactor1, sFactor1) AndAlso
+                       iDecUM1 = iDec1 AndAlso iDecUM2 = iDec2
                  Select RowID, QtyUM1, QtyUM2
 
         ' Without matching lines there is nothing to spread the total over.
