@@ -200,6 +200,12 @@ Public Class AP_frmItemSum3
         Dim oColorID As String = _Row("ColorID")
         Dim oSizeID As String = _Row("SizeID")
         Dim oAbcID As String = _Row("AbcID")
+        Dim oItemName As String = _Row("ItemName")
+        Dim oUMID1 As String = _Row("UMID1")
+        Dim oUMID2 As String = _Row("UMID2")
+        Dim oUMID3 As String = _Row("UMID3")
+        Dim oFactor1 As Decimal = _Row("Factor1")
+        Dim oFactor3 As Decimal = _Row("Factor3")
         Dim oQtyUM1 As Decimal = _Row("QtyUM1")
         Dim oQtyUM2 As Decimal = _Row("QtyUM2")
         Dim oQtyUM3 As Decimal = _Row("QtyUM3")
@@ -231,22 +237,41 @@ Public Class AP_frmItemSum3
         Dim sQtyUM2 As Decimal = 0
         Dim sQtyUM3 As Decimal = 0
 
-        ' Detail lines match on ItemID, and on colour, size and grade when each is equal, blank or
-        ' "ZZZ". They are taken in ItemData order, so the last one found absorbs the rounding
+        ' Detail lines match when they have non-zero UM1 and the same group key as in DataLoad.
+        ' They are taken in ItemData order, so the last one found absorbs the rounding
         ' remainder.
         Dim rs1 = From row In ItemData
                     Let RowID = JS_IsNull(row.Field(Of String)("RowID"), "")
                     Let ItemID = JS_IsNull(row.Field(Of String)(FldItemID), "")
+                    Let ItemName = JS_IsNull(row.Field(Of String)(FldItemName), "")
                     Let ColorID = JS_IsNull(row.Field(Of String)(FldColorID), "")
                     Let SizeID = JS_IsNull(row.Field(Of String)(FldSizeID), "")
                     Let AbcID = JS_IsNull(row.Field(Of String)(FldAbcID), "")
+                    Let UMID1 = JS_IsNull(row.Field(Of String)(FldUMID1), "")
+                    Let UMID2 = JS_IsNull(row.Field(Of String)(FldUMID2), "")
+                    Let UMID3 = JS_IsNull(row.Field(Of String)(FldUMID3), "")
+                    Let Factor1 = row.Field(Of Decimal?)("Factor1").GetValueOrDefault()
+                    Let Factor3 = row.Field(Of Decimal?)("Factor3").GetValueOrDefault()
+                    Let iDecUM1 = row.Field(Of Byte?)("iDecUM1").GetValueOrDefault()
+                    Let iDecUM2 = row.Field(Of Byte?)("iDecUM2").GetValueOrDefault()
+                    Let iDecUM3 = row.Field(Of Byte?)("iDecUM3").GetValueOrDefault()
                     Let QtyUM1 = JS_IsNull(row.Field(Of Decimal?)(FldQtyUM1), 0)
                     Let QtyUM2 = JS_IsNull(row.Field(Of Decimal?)(FldQtyUM2), 0)
                     Let QtyUM3 = JS_IsNull(row.Field(Of Decimal?)(FldQtyUM3), 0)
-                    Where ItemID.Equals(oItemID) _
-                    AndAlso {"", "ZZZ", oColorID}.Contains(ColorID) _
-                    AndAlso {"", "ZZZ", oSizeID}.Contains(SizeID) _
-                    AndAlso {"", "ZZZ", oAbcID}.Contains(AbcID)
+                    Where QtyUM1 <> 0 _
+                    AndAlso ItemID.Equals(oItemID) _
+                    AndAlso ItemName.Equals(oItemName) _
+                    AndAlso ColorID.Equals(oColorID) _
+                    AndAlso SizeID.Equals(oSizeID) _
+                    AndAlso AbcID.Equals(oAbcID) _
+                    AndAlso UMID1.Equals(oUMID1) _
+                    AndAlso UMID2.Equals(oUMID2) _
+                    AndAlso UMID3.Equals(oUMID3) _
+                    AndAlso Factor1 = oFactor1 _
+                    AndAlso Factor3 = oFactor3 _
+                    AndAlso iDecUM1 = oiDecUM1 _
+                    AndAlso iDecUM2 = oiDecUM2 _
+                    AndAlso iDecUM3 = oiDecUM3
                     Select RowID, QtyUM1, QtyUM2, QtyUM3
 
         If rs1.Count < 1 Then Exit Sub
