@@ -14,9 +14,9 @@ Public Class AP_frmTasks
 
         '#2 CONFIG
         With Me.cldTaskDate.Properties
-            .EditFormat.FormatString = "dd/MM/yyyy HH:mm tt"
-            .DisplayFormat.FormatString = "dd/MM/yyyy HH:mm tt"
-            .Mask.EditMask = "dd/MM/yyyy HH:mm tt"
+            .EditFormat.FormatString = "dd/MM/yyyy hh:mm tt"
+            .DisplayFormat.FormatString = "dd/MM/yyyy hh:mm tt"
+            .Mask.EditMask = "dd/MM/yyyy hh:mm tt"
             .Mask.MaskType = DevExpress.XtraEditors.Mask.MaskType.DateTime
             .VistaEditTime = DevExpress.Utils.DefaultBoolean.True
             .CalendarView = DevExpress.XtraEditors.Repository.CalendarView.Fluent
