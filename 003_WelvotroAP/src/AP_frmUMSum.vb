@@ -13,9 +13,9 @@ Public Class AP_frmUMSum
         Dim qty_kg As Decimal = 0
         For Each r As DataRow In ItemData.Rows
             If r("UMID1").ToString().ToUpper().Equals("KG") Then
-                qty_kg += r(QtyUM1)
+                If Not IsDBNull(r(QtyUM1)) Then qty_kg += r(QtyUM1)
             ElseIf r("UMID2").ToString().ToUpper().Equals("KG") Then
-                qty_kg += r(QtyUM2)
+                If Not IsDBNull(r(QtyUM2)) Then qty_kg += r(QtyUM2)
             End If
         Next
         nudKG.Value = qty_kg
@@ -33,7 +33,7 @@ Public Class AP_frmUMSum
         Dim rate_allo As Decimal = nudKG.Value / QtyKGS
         ' This is a deferred query, so each Count() and ls(i) reads the table again; it only works
         ' because row i is read before AlloSet rewrites it.
-        Dim ls = (From row In ItemData Let RowID = JS_IsNull(row.Field(Of String)("RowID"), "") Let UMID1 = JS_IsNull(row.Field(Of String)("UMID1"), "") Let UMID2 = JS_IsNull(row.Field(Of String)("UMID2"), "") Let QtyUM1 = JS_IsNull(row.Field(Of Decimal?)(Me.QtyUM1), 0) Let QtyUM2 = JS_IsNull(row.Field(Of Decimal?)(Me.QtyUM2), 0)
+        Dim ls = (From row In ItemData Let RowID = JS_IsNull(row.Field(Of String)("RowID"), "") Let UMID1 = JS_IsNull(row.Field(Of String)("UMID1"), "").ToString().ToUpper() Let UMID2 = JS_IsNull(row.Field(Of String)("UMID2"), "").ToString().ToUpper() Let QtyUM1 = JS_IsNull(row.Field(Of Decimal?)(Me.QtyUM1), 0) Let QtyUM2 = JS_IsNull(row.Field(Of Decimal?)(Me.QtyUM2), 0)
                   Let Factor1 = JS_IsNull(row.Field(Of Decimal?)("Factor1"), 0) Where (UMID1.Equals("KG") OrElse UMID2.Equals("KG"))
                   Select RowID, UMID1, UMID2, QtyUM1, QtyUM2, Factor1)
         For i = 0 To ls.Count() - 1
