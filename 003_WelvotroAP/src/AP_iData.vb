@@ -31,9 +31,9 @@ Public Class AP_iData
     ''' </summary>
     Public Property Value() As Byte
         Set(ByVal Value As Byte)
-            grb.Value = Value
             opt1.Checked = IIf(Value <= 1, True, False)
             opt2.Checked = IIf(Value >= 2, True, False)
+            grb.Value = Value
         End Set
         Get
             ' Reading back gives 0 or 2 while the panel is shown or both classes are in use, and 1
