@@ -231,15 +231,15 @@ Public Class AP_ucBarcode
             Case 2
                 ItemGet(_List(0))
 
-                QtyUM1 = _List(1)
+                QtyUM1 = If(IsNumeric(_List(1)), CDec(_List(1)), 0D)
                 QtyUM2 = 0
                 QtyUM3 = 0
 
             Case Else
                 ItemGet(_List(0))
 
-                QtyUM1 = _List(1)
-                QtyUM2 = _List(2)
+                QtyUM1 = If(IsNumeric(_List(1)), CDec(_List(1)), 0D)
+                QtyUM2 = If(IsNumeric(_List(2)), CDec(_List(2)), 0D)
                 QtyUM3 = 0
 
         End Select
