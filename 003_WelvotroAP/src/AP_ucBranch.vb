@@ -18,7 +18,7 @@ Public Class AP_ucBranch
     'Có cho sửa trên nút 3 chấm này hay ko
     Public Property IsAllowEdit As TextEditStyles
         Get
-            Return (txtID.Properties.TextEditStyle = TextEditStyles.HideTextEditor)
+            Return txtID.Properties.TextEditStyle
         End Get
         Set(ByVal value As TextEditStyles)
             txtID.Properties.TextEditStyle = value
@@ -145,7 +145,7 @@ Public ReadOnly Property TextSelected As String
 
     'Chuyển từ tự nhập sang chọn danh mục
     Private Sub txtID_ButtonClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs) Handles txtID.ButtonClick
-        Dim vfrm As New AP_frmPrintList
+        Using vfrm As New AP_frmPrintList
         With vfrm
             ' The dialog edits a clone, so Cancel leaves Listed untouched; only OK copies the
             ' result back.
@@ -163,5 +163,6 @@ Public ReadOnly Property TextSelected As String
                 End If
             End If
         End With
+        End Using
     End Sub
 End Class
