@@ -58,7 +58,7 @@ Public Class AP_ucDateTime
         ' the same day gives end 15:00.
         If cldDate1.DateTime > cldDate2.DateTime Then cldDate2.DateTime = cldDate1.DateTime
     End Sub
-    Private Sub cldDate2_Validated(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cldDate2_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles cldDate2.Validated
         If cldDate1.DateTime > cldDate2.DateTime Then cldDate1.DateTime = cldDate2.DateTime
     End Sub
     ''' <summary>
