@@ -222,10 +222,12 @@ Public Class AP_ucPeriodDate
     End Sub
 
     Private Sub cmbPeriodID_TextChanged(sender As System.Object, e As System.EventArgs) Handles cmbPeriodID.TextChanged
-        ' Any text change, typed or set in code, overwrites both dates with the selected period's
-        ' Date1 and Date2 columns, so manual date edits are lost whenever the period changes.
-        cldDate1.DateTime = CDate(cmbPeriodID.GetColumnValue("Date1"))
-        cldDate2.DateTime = CDate(cmbPeriodID.GetColumnValue("Date2"))
+        ' Any text change that matches a period, typed or set in code, overwrites both dates with the
+        ' selected period's Date1 and Date2 columns, so manual date edits are lost whenever the period changes.
+        Dim vDate1 As Object = cmbPeriodID.GetColumnValue("Date1")
+        Dim vDate2 As Object = cmbPeriodID.GetColumnValue("Date2")
+        If vDate1 IsNot Nothing AndAlso Not IsDBNull(vDate1) Then cldDate1.DateTime = CDate(vDate1)
+        If vDate2 IsNot Nothing AndAlso Not IsDBNull(vDate2) Then cldDate2.DateTime = CDate(vDate2)
         Me.OnTextChanged(e)
     End Sub
 
