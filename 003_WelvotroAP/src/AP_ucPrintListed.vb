@@ -21,7 +21,7 @@ Public Class AP_ucPrintListed
 
     Public Property IsAllowEdit() As TextEditStyles
         Get
-            Return txtID.Properties.TextEditStyle = TextEditStyles.HideTextEditor
+            Return txtID.Properties.TextEditStyle
         End Get
         Set(ByVal value As TextEditStyles)
             txtID.Properties.TextEditStyle = value
