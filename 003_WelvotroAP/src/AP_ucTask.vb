@@ -108,10 +108,10 @@ Public Class AP_ucTask
         ' Outer clicks must not close the flyout while the modal dialog is open. They are allowed
         ' again afterwards.
         FlowPanel.Options.CloseOnOuterClick = False
-        With New AP_frmTasks
-            .Row = Task.TaskAdd
-            If .ShowDialog = Windows.Forms.DialogResult.OK Then TaskLoad()
-        End With
+        Using frm As New AP_frmTasks
+            frm.Row = Task.TaskAdd
+            If frm.ShowDialog = Windows.Forms.DialogResult.OK Then TaskLoad()
+        End Using
         FlowPanel.Options.CloseOnOuterClick = True
     End Sub
     Private Sub btnEdit_Click(sender As Object, e As EventArgs) Handles btnEdit.Click
@@ -119,10 +119,10 @@ Public Class AP_ucTask
         ' Only the task's creator may edit it; anyone else gets no response.
         If Row("CreatorID").Equals(JS_LoginID) = False Then Exit Sub
         FlowPanel.Options.CloseOnOuterClick = False
-        With New AP_frmTasks
-            .Row = Task.TaskPosition()
-            If .ShowDialog = Windows.Forms.DialogResult.OK Then TaskLoad()
-        End With
+        Using frm As New AP_frmTasks
+            frm.Row = Task.TaskPosition()
+            If frm.ShowDialog = Windows.Forms.DialogResult.OK Then TaskLoad()
+        End Using
         FlowPanel.Options.CloseOnOuterClick = True
     End Sub
     Private Sub btnDel_Click(sender As Object, e As EventArgs) Handles btnDel.Click
