@@ -59,12 +59,12 @@ Public Class CL_frmLock
         If GridView IsNot Nothing Then
             ' One procedure call per checked row. GridBand is used only when GridView is Nothing.
             For Each dr As DataRow In GridView.CheckSelection.SelectedRows
-                RunSP(CStr(dr(ColID)))
+                If Not RunSP(CStr(dr(ColID))) Then Exit Sub
             Next
 
         ElseIf GridBand IsNot Nothing Then
             For Each dr As DataRow In GridBand.CheckSelection.SelectedRows
-                RunSP(CStr(dr(ColID)))
+                If Not RunSP(CStr(dr(ColID))) Then Exit Sub
             Next
 
         End If
