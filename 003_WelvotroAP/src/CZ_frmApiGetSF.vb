@@ -15,7 +15,7 @@ Public Class CZ_frmApiGetSF : Inherits Libs.JS_Form
     Private Sub grOutput_CustomButtonClick(sender As Object, e As DevExpress.XtraBars.Docking2010.BaseButtonEventArgs) Handles grOutput.CustomButtonClick
         ' "Copy" is the Tag given to the header button in the designer.
         If e.Button.Properties.Tag.Equals("Copy") Then
-            Clipboard.SetText(txtOutputJson.Text, TextDataFormat.UnicodeText)
+            If Not String.IsNullOrEmpty(txtOutputJson.Text) Then Clipboard.SetText(txtOutputJson.Text, TextDataFormat.UnicodeText)
         End If
     End Sub
 
