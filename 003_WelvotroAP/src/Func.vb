@@ -129,8 +129,9 @@ Public Module Func
 #Region "ShowForm Funciton"
 
     Public Function AP_ConfirmAlert() As DialogResult
-        Dim frm As New AP_frmConfirmAlert With {.TopMost = True}
-        Return frm.ShowDialog(JS_MainForm)
+        Using frm As New AP_frmConfirmAlert With {.TopMost = True}
+            Return frm.ShowDialog(JS_MainForm)
+        End Using
     End Function
 
     Public Sub AP_ShowTaskPanel(task As AP_clsTasks)
@@ -227,13 +228,15 @@ Public Module Func
 #Region "Addrress + Phone"
     Public Function AP_DevAddr(_Allow As JS_MenuAllow, _IsSelect As Boolean) As DataRow
         Dim mRow As DataRow = Nothing
-        With New CL_frmDevAddr
+        Dim frm As New CL_frmDevAddr
+        With frm
             .MenuAllow = _Allow
             ' Replaces MenuID on the permission object passed in.
             .MenuAllow.MenuID = "ADBA"
             .IsSelect = _IsSelect
             If .ShowDialog() = DialogResult.OK Then mRow = .SelectedRow
         End With
+        frm.Dispose()
         Return mRow
     End Function
     Public Function AP_ObjAddr(_ObjectID As String, _ObjectName As String, _IsSelect As Boolean) As DataRow
@@ -258,6 +261,7 @@ Public Module Func
             .IsSelect = _IsSelect
             If .ShowDialog() = DialogResult.OK Then mRow = .SelectedRow
         End With
+        frm.Dispose()
 
         Return mRow
     End Function
@@ -281,6 +285,7 @@ Public Module Func
             .IsSelect = _IsSelect
             If .ShowDialog() = DialogResult.OK Then mRow = .SelectedRow
         End With
+        frm.Dispose()
 
         Return mRow
     End Function
@@ -307,6 +312,7 @@ Public Module Func
             .IsSelect = _IsSelect
             If .ShowDialog() = DialogResult.OK Then mRow = .SelectedRow
         End With
+        frm.Dispose()
 
         Return mRow
     End Function
@@ -393,7 +399,7 @@ Public Module Func
         plain = Replace(plain, vbTab, ", ")
         plain = Replace(plain, ".;", "; ")
 
-        Do While plain.IndexOf("  ") > 0
+        Do While plain.IndexOf("  ") >= 0
             plain = Replace(plain, "  ", " ")
         Loop
 
