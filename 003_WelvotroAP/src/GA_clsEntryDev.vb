@@ -187,10 +187,15 @@ Public Class GA_clsEntryDev
             ' The same date bounds both ends, so the post covers only that one document date.
             .SqlParaAdd("@Date1", row.Item("DocumentDate"))
             .SqlParaAdd("@Date2", row.Item("DocumentDate"))
-            ' This method turns it off and does not restore it, so later calls on JS_SVR keep the
-            ' False setting.
+            ' This method turns it off for this post and then restores the earlier setting, so
+            ' later calls on JS_SVR are not affected.
+            Dim showEx As Boolean = .Svr.IsShowEx
             .Svr.IsShowEx = False
-            Return .ExecNonTrans()
+            Try
+                Return .ExecNonTrans()
+            Finally
+                .Svr.IsShowEx = showEx
+            End Try
         End With
 
     End Function
@@ -211,8 +216,13 @@ Public Class GA_clsEntryDev
             .SqlParaAdd("@MRowID", MRowID)
             .SqlParaAdd("@Date1", DocumentDate)
             .SqlParaAdd("@Date2", DocumentDate)
+            Dim showEx As Boolean = .Svr.IsShowEx
             .Svr.IsShowEx = False
-            Return .ExecNonTrans()
+            Try
+                Return .ExecNonTrans()
+            Finally
+                .Svr.IsShowEx = showEx
+            End Try
         End With
 
     End Function
