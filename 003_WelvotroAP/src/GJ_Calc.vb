@@ -68,6 +68,7 @@ Public Class GJ_Calc
                 _Row("BaseAmtBefVat") = VatCalc.AmtBefVat : _Row("BaseAmtVat") = VatCalc.AmtVat : _Row("BaseAmtAftVat") = VatCalc.AmtAftVat
             ' Only BaseAmtAftVat is written here, so the edited BaseAmtVat stays as entered.
             Case "BaseAmtVat"
+                VatCalc.AmtVat = _Row("BaseAmtVat")
                 VatCalc.VatCalc(False)
                 _Row("BaseAmtAftVat") = VatCalc.AmtAftVat
         End Select
