@@ -59,7 +59,7 @@ Public Class MM_clsDefault
                 ExpAcctID = JS_IsNull(DT.Rows(0)("ExpAcctID"), "")
                 IEModeID1 = JS_IsNull(DT.Rows(0)("IEModeID1"), "")
                 IEModeID2 = JS_IsNull(DT.Rows(0)("IEModeID2"), "")
-                iDebtM = JS_IsNull(DT.Rows(0)("iDebtM"), "")
+                iDebtM = JS_IsNull(DT.Rows(0)("iDebtM"), 0)
             End If
         End With
     End Sub
