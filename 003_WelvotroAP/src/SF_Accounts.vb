@@ -106,7 +106,7 @@ Public Class SF_Accounts
         Dim restResponse As RestResponse = client.Execute(request)
         ' The raw response is handed back by reference even when the status is not OK, and it is
         ' then shown to the user.
-        getJson = restResponse.Content.ToString()
+        getJson = If(restResponse.Content, If(restResponse.ErrorMessage, ""))
         If restResponse.StatusCode = HttpStatusCode.OK Then
             Try
                 Dim AccOut As AccountOutput = JsonConvert.DeserializeObject(Of AccountOutput)(getJson)
@@ -178,7 +178,7 @@ Public Class SF_Accounts
         ' Addresses are written only after the account row has been saved, and each one carries
         ' the same ObjectID.
         For Each addr In ac.account_details
-            AccountDetailsSave(ac, addr)
+            If Not AccountDetailsSave(ac, addr) Then Exit Function
         Next
 
         AccountSave = True
