@@ -298,6 +298,9 @@ FINISH:
         I_Str = "}" + Environment.NewLine + "]"
         R_Str = "}}]"
         result = Replace(result, I_Str, R_Str)
+        I_Str = "}," + Environment.NewLine
+        R_Str = "}}," + Environment.NewLine
+        result = Replace(result, I_Str, R_Str)
         result = "{""products"":" + result + "}"
 
         Return result
@@ -308,6 +311,7 @@ FINISH:
         ' Option Compare Text makes this comparison case-insensitive, so "Create" also gives 2.
         ' Every other type value, including an empty one, gives 3.
         Dim createType As Byte = IIf(type = "create", 2, 3)
+        If ac.Attribute Is Nothing Then ac.Attribute = New AttributeList
 
         With JS_Common.JS_SVR
             .SqlCmdType = CommandType.StoredProcedure
