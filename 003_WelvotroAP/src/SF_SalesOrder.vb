@@ -70,8 +70,8 @@ Public Class SF_SalesOrder
       getRes = client.Execute(req)
 
       ' getJson is overwritten before the status check, so the caller and the error box below
-      ' see the body for both success and failure.
-      getJson = getRes.Content.ToString
+      ' see the body, or the transport error when there is no body, for both success and failure.
+      getJson = If(getRes.Content, If(getRes.ErrorMessage, ""))
 
       If getRes.StatusCode = HttpStatusCode.OK Then
          Try
