@@ -191,7 +191,7 @@ Public Class OM_clsDefault
             .SqlParaAdd("@IEModeID1", SqlDbType.VarChar, 20, "IEModeID1")
             .SqlParaAdd("@IEModeID2", SqlDbType.VarChar, 20, "IEModeID2")
             .SqlParaAdd("@IsNoneVat", SqlDbType.VarChar, 20, "IsNoneVat")
-            .SqlParaAdd("@iDebtM", SqlDbType.Bit, 2, "iDebtM")
+            .SqlParaAdd("@iDebtM", SqlDbType.TinyInt, 1, "iDebtM")
             .SqlParaAdd("@InvRemark", SqlDbType.NVarChar, 250, "InvRemark")
             .SqlParaAdd("@CreatorID", Libs.JS_Common.JS_LoginID)
             Return .TableSave(ListData)
