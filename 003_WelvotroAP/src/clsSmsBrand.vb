@@ -12,6 +12,7 @@ Public Class AP_clsSmsBrand
     Public Property Type_send As String
     Public Property Messages As String
     Public Property Para As JS_ParaFR
+    Private Shared ReadOnly SmsHttpClient As New HttpClient()
 
 
     Public Sub New()
@@ -138,7 +139,7 @@ Public Class AP_clsSmsBrand
         Try
             ' Chuẩn bị Body
             Dim body As New Dictionary(Of String, String)()
-            Dim request As New HttpRequestMessage(HttpMethod.Post, ApiUrl)
+            Using request As New HttpRequestMessage(HttpMethod.Post, ApiUrl)
             body.Add("sender", BrandName)
             body.Add("receiver", Para.CustomText)
             body.Add("type_send", Type_send)
@@ -151,8 +152,8 @@ Public Class AP_clsSmsBrand
             request.Content = New FormUrlEncodedContent(body)
 
             ' Gửi yêu cầu
-            Dim client As New HttpClient()
-            Dim response As HttpResponseMessage = Await client.SendAsync(request)
+            Dim client As HttpClient = SmsHttpClient
+            Using response As HttpResponseMessage = Await client.SendAsync(request)
 
             ' Kiểm tra kết quả
             If response.StatusCode = Net.HttpStatusCode.OK Then
@@ -162,8 +163,11 @@ Public Class AP_clsSmsBrand
                 Call JS_Funs.JS_MsgBox(Result, MsgBoxStyle.OkOnly, JS_MsgImage.Information, JS_MsgButton.OK)
                 Return False
             End If
+            End Using
+            End Using
         Catch ex As Exception
             ' Xử lý lỗi nếu có
+            Call JS_Funs.JS_MsgBox(ex.Message, MsgBoxStyle.OkOnly, JS_MsgImage.Information, JS_MsgButton.OK)
             Return False
         End Try
         '*Chuẩn bị body: JSON Payload hoặc URL-encoded Form Data.
