@@ -98,10 +98,11 @@ Public Module OM_Menu
             ' Only direct subclasses of JS_Form are matched; a form derived from another JS_Form
             ' subclass is skipped.
             If item.BaseType = GetType(JS_Form) Then
+                Dim frms As JS_Form = Nothing
                 Try
                     ' An exception on one form is swallowed and the loop moves on to the next
                     ' type.
-                    Dim frms As JS_Form = TryCast(Activator.CreateInstance(System.Type.GetType(item.FullName)), JS_Form)
+                    frms = TryCast(Activator.CreateInstance(System.Type.GetType(item.FullName)), JS_Form)
                     Dim g As JS_clsLangForm = frms.Lang
 
                     g.GetText(frms)
@@ -114,8 +115,9 @@ Public Module OM_Menu
                         Exit Sub
                     End If
 
-                    frms.Close()
                 Catch ex As Exception
+                Finally
+                    If frms IsNot Nothing Then frms.Close()
                 End Try
             End If
         Next
