@@ -131,8 +131,8 @@ Public Class OM_clsOutsidePrice
     Public Function ListPosition() As DataRow
         Dim dr As DataRow
         If ListBind.Position >= 0 Then
-            dr = ListData.Rows(ListBind.Position)
-            ' A deleted row still holds its index, so AcceptChanges drops pending deletions and
+            dr = DirectCast(ListBind.Current, DataRowView).Row
+            ' A deleted or detached row cannot be used, so AcceptChanges drops pending deletions and
             ' the lookup is retried against the remaining rows.
             If dr.RowState = DataRowState.Deleted OrElse dr.RowState = DataRowState.Detached Then
                 ListData.AcceptChanges()
