@@ -225,7 +225,10 @@ L0:
         ' position during add or edit does not overwrite unsaved lines.
         If iStatus > 1 Then Exit Sub
         If Not tabList.SelectedTabPage Is pageDoc Then Exit Sub
-        btnAutoID.Enabled = iStatus = 1
+        ' The branch combo is bound after txtMRowID and still shows the previous row here, so the
+        ' current row's branch is looked up.
+        Dim drBranch As DataRow = cmbBranchID(List.ListPosition()("BranchID").ToString)
+        btnAutoID.Enabled = iStatus = 1 AndAlso drBranch IsNot Nothing AndAlso CBool(drBranch("IsEdit"))
         ItemLoad()
 
     End Sub
@@ -426,7 +429,7 @@ L0:
             If .ListSave() Then
                 iStatus = 1
                 .ListEdit()
-                bgrWorker.RunWorkerAsync()
+                If Not bgrWorker.IsBusy Then bgrWorker.RunWorkerAsync()
                 ItemLoad()
 
                 Select Case List.Trans.iMsg
