@@ -105,6 +105,7 @@ Partial Public Class OM_frmInvoice
         Try
             Dev.EntryPost(List.ListPosition())
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
