@@ -85,10 +85,10 @@ Public Class OM_frmInvoiceGOF
             dgcList.DataSource = .ListBind
         End With
 
-        ' This grid filter hides receipts dated after OFDate and rows whose iData differs from
-        ' this form's value, without removing them from the data source.
+        ' This grid filter hides receipts dated after OFDate and rows whose iData falls outside
+        ' the range this form's value takes, without removing them from the data source.
         Dim cr1 As DevExpress.Data.Filtering.CriteriaOperator = DevExpress.Data.Filtering.CriteriaOperator.Parse("[DocumentDate] <= ?", OFDate)
-        Dim cr2 As DevExpress.Data.Filtering.CriteriaOperator = DevExpress.Data.Filtering.CriteriaOperator.Parse("[iData] = ?", iData)
+        Dim cr2 As DevExpress.Data.Filtering.CriteriaOperator = DevExpress.Data.Filtering.CriteriaOperator.Parse(If(iData = 0, "[iData] <= 1", If(iData = 2, "[iData] >= 1", "[iData] = 1")))
         dgvList.ActiveFilterCriteria = DevExpress.Data.Filtering.CriteriaOperator.And(cr1, cr2)
     End Sub
 
