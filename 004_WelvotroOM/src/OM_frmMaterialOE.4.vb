@@ -371,7 +371,7 @@ Partial Public Class OM_frmMaterialOE
 
     Private Sub SB_Load()
         ' Any error jumps to L0. This guarantees the wait form is closed, and the rest of the load
-        ' is skipped without a message.
+        ' is skipped and the error is shown.
         On Error GoTo L0
         JS_WaitFormShow()
         Dim dr0 As DataRow = List.ItemESS_Get
@@ -391,6 +391,7 @@ Partial Public Class OM_frmMaterialOE
         tabDetail.SelectedTabPage = pageDetail
 L0:
         JS_WaitFormClose()
+        If Err.Number <> 0 Then MessageBox.Show(Err.Description, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
     End Sub
 
     Private Sub CustomHeaderButtonClick(sender As Object, e As DevExpress.XtraTab.ViewInfo.CustomHeaderButtonEventArgs) Handles tabDetail.CustomHeaderButtonClick
@@ -444,7 +445,10 @@ L0:
         ' includes unsaved changes. When browsing, MRowID is the session.
         If iStatus > 1 Then
             List.SessionID = JS_NewID()
-            If List.ItemSave = False Then Exit Sub
+            If List.ItemSave = False Then
+                flpTools.Options.CloseOnOuterClick = True
+                Exit Sub
+            End If
         Else
             List.SessionID = txtMRowID.Text
         End If
@@ -558,5 +562,6 @@ L0:
         tabDetail.SelectedTabPage = pageDetail
 L0:
         JS_WaitFormClose()
+        If Err.Number <> 0 Then MessageBox.Show(Err.Description, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
     End Sub
 End Class
