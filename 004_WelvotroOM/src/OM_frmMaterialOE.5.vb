@@ -37,7 +37,10 @@ Partial Public Class OM_frmMaterialOE
 
         tabDetail.SelectedTabPage = pageDetail
 EndProc:
+        Dim sErr As String = ""
+        If Err.Number <> 0 Then sErr = Err.Description
         JS_WaitFormClose()
+        If sErr <> "" Then MsgBox(sErr)
     End Sub
 
     Private Sub IS_Load()
@@ -62,7 +65,10 @@ EndProc:
 
         tabDetail.SelectedTabPage = pageDetail
 EndProc:
+        Dim sErr As String = ""
+        If Err.Number <> 0 Then sErr = Err.Description
         JS_WaitFormClose()
+        If sErr <> "" Then MsgBox(sErr)
     End Sub
 
     Private Sub CLR_Load()
@@ -79,7 +85,10 @@ EndProc:
 
         tabDetail.SelectedTabPage = pageDetail
 EndProc:
+        Dim sErr As String = ""
+        If Err.Number <> 0 Then sErr = Err.Description
         JS_WaitFormClose()
+        If sErr <> "" Then MsgBox(sErr)
     End Sub
 
     Private Sub dgvItem_MenuClick(sender As Object, e As EventArgs) Handles dgvItem.MenuClick
