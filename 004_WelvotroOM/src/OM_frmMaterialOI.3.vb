@@ -343,6 +343,7 @@ Partial Public Class OM_frmMaterialOI
         tabDetail.SelectedTabPage = pageDetail
 ErrLine:
         JS_Funs.JS_WaitFormClose()
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation, Me.Text)
     End Sub
 
     Private Sub CustomHeaderButtonClick(sender As Object, e As DevExpress.XtraTab.ViewInfo.CustomHeaderButtonEventArgs) Handles tabDetail.CustomHeaderButtonClick
@@ -515,6 +516,7 @@ ErrLine:
         tabDetail.SelectedTabPage = pageDetail
 ErrLine:
         JS_Funs.JS_WaitFormClose()
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation, Me.Text)
     End Sub
 
     Private Sub IR_Load()
@@ -535,6 +537,7 @@ ErrLine:
         tabDetail.SelectedTabPage = pageDetail
 ErrLine:
         JS_Funs.JS_WaitFormClose()
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation, Me.Text)
     End Sub
 
     Private Sub CLR_Load()
@@ -551,6 +554,7 @@ ErrLine:
         tabDetail.SelectedTabPage = pageDetail
 ErrLine:
         JS_Funs.JS_WaitFormClose()
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation, Me.Text)
     End Sub
 
     Private Sub dgvItem_MenuClick(sender As Object, e As EventArgs) Handles dgvItem.MenuClick
