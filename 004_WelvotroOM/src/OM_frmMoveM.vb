@@ -326,7 +326,7 @@ L1:     If _Return = False Then AP_ShowAlertPanel("ErrorSave")
                 End If
                 If .Rows(Row0)("QtyUM2") < 0 Then
                     .Rows(Row0).SetColumnError("QtyUM2", "Ô (Cell) này bắt buộc nhập.")
-                    .Rows(Row0).SetColumnError("QtyUM2", "Ô (Cell) này bắt buộc nhập.")
+                    dgbItem.Columns("QtyUM2").Visible = True
                 End If
 
                 If .Rows(Row0).HasErrors Then
@@ -436,7 +436,10 @@ L0:             CalcQty.IsCalculating = False
         ' the lines on screen are kept.
         If iStatus > 1 Then Exit Sub
         If Not tabList.SelectedTabPage Is pageDoc Then Exit Sub
-        btnAutoID.Enabled = iStatus = 1
+        ' The branch combo is bound after txtMRowID and still shows the previous row here, so the
+        ' current row's branch is looked up.
+        Dim drBranch As DataRow = cmbBranchID(List.ListPosition()("BranchID").ToString)
+        btnAutoID.Enabled = iStatus = 1 AndAlso drBranch IsNot Nothing AndAlso CBool(drBranch("IsEdit"))
         DetailLoad(False)
     End Sub
     Private Sub tabList_SelectedPageChanged(sender As Object, e As DevExpress.XtraTab.TabPageChangedEventArgs) _
