@@ -238,7 +238,7 @@ JS_CANCELLLIED:
                 ' on a null DevDate.
                 If DateDiff(DateInterval.Day, cldOrderDate.DateTime, CDate(.Rows(i)("DevDate"))) < 0 Then
                     .Rows(i).SetColumnError("DevDate", "Thời hạn sản xuất phải >= Ngày lập ĐGC.")
-                    dgbItemF.Columns("DevDate").Visible = True
+                    dgvItemM.Columns("DevDate").Visible = True
                 End If
 
                 If .Rows(i).HasErrors Then .Rows(i).RowError = "Dòng này có Ô (Cell) bị báo lỗi"
