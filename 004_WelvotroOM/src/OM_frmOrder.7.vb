@@ -45,7 +45,10 @@ Partial Public Class OM_frmOrder
         ' the detail here would overwrite the unsaved entry.
         If iStatus > 1 Then Exit Sub
         If tabList.SelectedTabPage Is pageDoc Then
-            btnAutoID.Enabled = (iStatus = 1)
+            ' The branch combo is bound after txtMRowID and still shows the previous row here, so the
+            ' current row's branch is looked up.
+            Dim drBranch As DataRow = cmbBranchID(List.ListPosition()("BranchID").ToString)
+            btnAutoID.Enabled = (iStatus = 1 AndAlso drBranch IsNot Nothing AndAlso CBool(drBranch("IsEdit")))
             DetailLoad(False)
         End If
     End Sub
@@ -154,8 +157,8 @@ Partial Public Class OM_frmOrder
     End Sub
 
     ''' <summary>
-    ''' The loop runs over the finished-item rows, skipping scrap, and then refreshes the
-    ''' semi-finished grid totals.
+    ''' The loop runs over the scrap rows of ItemFData, the rows the semi-finished grid shows, and
+    ''' then refreshes the semi-finished grid totals.
     ''' </summary>
     Private Sub btnCalcS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCalcS.Click
         If iStatus <= 1 Then Exit Sub
@@ -163,9 +166,7 @@ Partial Public Class OM_frmOrder
         List.ItemFData.AcceptChanges()
         CalcMS.IsCalculating = True
         For Each nr As DataRow In List.ItemFData.Rows
-            If CBool(nr("IsScrap")) Then
-            Else : CalcMS.CalcQty(nr, "QtyUM1")
-            End If
+            If CBool(nr("IsScrap")) Then CalcMS.CalcQty(nr, "QtyUM1")
         Next
         CalcMS.IsCalculating = False
 
