@@ -84,6 +84,7 @@ EndFx:
             dgcItemS.DataSource = List.ItemSBind
 EndEx:
             JS_WaitFormClose()
+            If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation)
         End If
 
         flpTools.Options.CloseOnOuterClick = True
@@ -367,7 +368,7 @@ EndFx:
                 ' already loaded.
                 If iStatus > 1 Then
                     List.SessionID = JS_NewID()
-                    List.ItemFSave()
+                    If Not List.ItemFSave() Then Exit Sub
                     List.ItemFLoad(True)
                     With f
                         .TransID = "MO" : .MRowID = List.SessionID : .ItemData = List.ItemFData
