@@ -757,6 +757,7 @@ L_ItemNew:
                 flpTools.HidePopup()
 L_ExitImport:
                 JS_Funs.JS_WaitFormClose()
+                If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical)
             End If
         End With
         flpTools.Options.CloseOnOuterClick = True
