@@ -8,6 +8,7 @@ Public Class OM_frmPriceReset
     Private Property Calc As New OM_Calc(False)
 
     Private Property IsChanged As Boolean = False
+    Private Property SaveFailed As Boolean = False
 
     Private Sub IniForm()
         Dim GridLayout As New Libs.JS_GridLayout With {.GridID = MenuAllow.MenuID, .GridView = dgvDetail}
@@ -110,6 +111,7 @@ Public Class OM_frmPriceReset
             Exit Sub
         End If
         DetailSave()
+        If SaveFailed Then Exit Sub
         ' The grid is reloaded only when posting succeeds. After a failure the user's selection
         ' and the recalculated values stay on screen.
         If Post() Then
@@ -147,6 +149,7 @@ Public Class OM_frmPriceReset
     ''' </summary>
     Private Sub DetailSave()
         SessionID = Libs.JS_Funs.JS_NewID
+        SaveFailed = False
         Dim Row As DataRow
         For i As Integer = 0 To dgvDetail.SelectedRowsCount - 1
             Row = dgvDetail.GetDataRow(dgvDetail.GetSelectedRows(i))
@@ -174,7 +177,7 @@ Public Class OM_frmPriceReset
             .SqlParaAdd("@CostOM", _Row.Item("CostOM"))
             .SqlParaAdd("@AmtBefVat", _Row.Item("AmtBefVat"))
             .SqlParaAdd("@AmtOfVat", _Row.Item("AmtOfVat"))
-            .ExecNonTrans()
+            If Not .ExecNonTrans() Then SaveFailed = True
         End With
     End Sub
 
