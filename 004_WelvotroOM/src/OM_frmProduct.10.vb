@@ -31,7 +31,9 @@ Partial Public Class OM_frmProduct
 ' Success also falls through to this label, so the wait form is closed on both the normal and the
 ' error path.
 Err_Handler:
+        Dim ErrNo As Integer = Err.Number, ErrText As String = Err.Description
         Libs.JS_Funs.JS_WaitFormClose()
+        If ErrNo <> 0 Then MessageBox.Show(ErrText)
     End Sub
 
     Private Sub IR_Load()
@@ -60,7 +62,9 @@ Err_Handler:
 
         tabDetail.SelectedTabPage = pageF
 Err_Handler:
+        Dim ErrNo As Integer = Err.Number, ErrText As String = Err.Description
         Libs.JS_Funs.JS_WaitFormClose()
+        If ErrNo <> 0 Then MessageBox.Show(ErrText)
     End Sub
 
     Private Sub dgvItemM_MenuClick(sender As Object, e As EventArgs) Handles dgvItemM.MenuClick
@@ -115,6 +119,7 @@ Err_Handler:
             Try
                 Dev.EntryPost(List.ListPosition)
             Catch Ex As Exception
+                MessageBox.Show(Ex.Message)
             End Try
         End If
     End Sub
