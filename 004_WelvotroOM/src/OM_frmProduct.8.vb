@@ -445,7 +445,7 @@ Line1:
                 .ListEdit()
                 ' RunWorkerAsync throws InvalidOperationException if the worker is still busy from
                 ' an earlier save.
-                bgrWorker.RunWorkerAsync()
+                If Not bgrWorker.IsBusy Then bgrWorker.RunWorkerAsync()
                 ' iMsg 1 shows the entry message panel after saving; 2 does nothing.
                 Select Case List.Trans.iMsg
                     Case 1
