@@ -281,6 +281,7 @@ Partial Public Class OM_frmProduct
 ' Code after an error is skipped, which leaves the grids bound to their previous sources.
 ErrLoad:
         Call JS_Funs.JS_WaitFormClose()
+        If Err.Number <> 0 Then XtraMessageBox.Show(Err.Description, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
     End Sub
 
