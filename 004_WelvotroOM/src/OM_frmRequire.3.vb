@@ -214,6 +214,13 @@ GoExit:
             ItemAddRow
 GoExit:
             QtyCalc.IsCalculating = False
+            If Err.Number <> 0 Then
+                With JS_Msg
+                    .Msg1 = Err.Description
+                    .Msg2 = Err.Description
+                End With
+                JS_ActionBar1.Msg = JS_Msg
+            End If
         Case "CostUM1", "CostUM2"
             On Error GoTo GoExitUnit
             If UnitCalc.QtyCalc.IsCalculating Then Exit Sub
@@ -385,7 +392,10 @@ GoExitUnit:
         ' is selected.
         If iStatus > 1 Then Exit Sub
         If tabList.SelectedTabPage IsNot pageDoc Then Exit Sub
-        btnAutoID.Enabled = iStatus=1
+        ' The branch combo is bound after txtMRowID and still shows the previous row here, so the
+        ' current row's branch is looked up.
+        Dim drBranch As DataRow = cmbBranchID(List.ListPosition()("BranchID").ToString)
+        btnAutoID.Enabled = iStatus=1 AndAlso drBranch IsNot Nothing AndAlso CBool(drBranch("IsEdit"))
         DetailLoad(False)
     End Sub
 End Class
