@@ -430,6 +430,7 @@ Partial Public Class OM_frmRequire
             Next
 Err:
             JS_WaitFormClose()
+            If Err.Number <> 0 Then XtraMessageBox.Show(Me, Err.Description, Text)
         End If
         flpTools.Options.CloseOnOuterClick = True
     End Sub
