@@ -337,7 +337,7 @@ lblOut:
             ' A lot cannot be looked up until the line has an item.
             If drF.Item("FItemID").Equals("") Then Exit Sub
 
-            Dim frm As New AP.AP_frmLotBal : With frm
+            Using frm As New AP.AP_frmLotBal : With frm
                 .List.IsBal = True
                 .List.BranchID = cmbBranchID.Text
                 .List.iData = CType(cmbiData.Text, Byte)
@@ -356,17 +356,17 @@ lblOut:
                 drF.Item("LotID") = drSelected.Item("LotID")
                 drF.Item("LotNo") = drSelected.Item("LotNo")
                 dgvItemF.SetFocusedValue(drSelected.Item("LotNo"))
-            End With
+            End With : End Using
         Else
             ' Every other button column edits its own value as a remark. The value is written only
             ' when the dialog returns OK.
-            Dim frm As New AP_Remark : With frm
+            Using frm As New AP_Remark : With frm
                 .Remark = drF.Item(dgvItemF.FocusedColumn.Name)
                 If .ShowDialog() <> DialogResult.OK Then Exit Sub
 
                 dgvItemF.SetFocusedValue(.Remark)
                 drF.Item(dgvItemF.FocusedColumn.Name) = .Remark
-            End With
+            End With : End Using
         End If
     End Sub
 
