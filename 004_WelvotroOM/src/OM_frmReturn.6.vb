@@ -244,7 +244,7 @@ Err_Line:
                 ' The empty value is included, so locations with no store are offered as well.
                 CType(dgvItemS.Columns("LocalID").ColumnEdit, JS_SearchX).Filter = New DevExpress.Data.Filtering.InOperator("StoreID", New String() {"", drS.Item("StoreID")})
             Case "AbcID"
-                CType(dgvItemF.Columns("AbcID").ColumnEdit, JS_SearchX).Filter = New DevExpress.Data.Filtering.InOperator("ItemID", New String() {"", drS.Item("FItemID")})
+                CType(dgvItemS.Columns("AbcID").ColumnEdit, JS_SearchX).Filter = New DevExpress.Data.Filtering.InOperator("ItemID", New String() {"", drS.Item("FItemID")})
         End Select
     End Sub
 #End Region
