@@ -65,6 +65,7 @@ Partial Public Class OM_frmReturn
 
 L0:
         JS_WaitFormClose()
+        If Err.Number <> 0 Then MessageBox.Show(Err.Description)
     End Sub
 
     Private Sub CustomHeaderButtonClick(sender As Object, e As DevExpress.XtraTab.ViewInfo.CustomHeaderButtonEventArgs) Handles tabDetail.CustomHeaderButtonClick
@@ -386,6 +387,7 @@ L0:
         tabDetail.SelectedTabPage = pageF
 L0:
         JS_WaitFormClose()
+        If Err.Number <> 0 Then MessageBox.Show(Err.Description)
     End Sub
 
     Private Sub IS_Load()
@@ -416,6 +418,7 @@ L0:
 
 L0:
         JS_WaitFormClose()
+        If Err.Number <> 0 Then MessageBox.Show(Err.Description)
     End Sub
 
     Private Sub RunWorkerStart(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles bgrWorker.DoWork
@@ -437,7 +440,7 @@ L0:
             Try
                 Dev.EntryPost(List.ListPosition)
             Catch ex As Exception
-
+                MessageBox.Show(ex.Message)
             End Try
         End If
     End Sub
