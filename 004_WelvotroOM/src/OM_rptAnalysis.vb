@@ -102,7 +102,7 @@ Public Class OM_rptAnalysis
     End Sub
 
     ''' <summary>
-    ''' Returns True only when ReturnDataTable gives a table. Any exception is swallowed and leaves
+    ''' Returns True only when ReturnDataTable gives a table. Any exception is shown and leaves
     ''' False, and DataList may keep the previous table.
     ''' </summary>
     Function RunSP() As Boolean
@@ -130,6 +130,7 @@ Public Class OM_rptAnalysis
             End With
             If DataList IsNot Nothing Then RunSP = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 #End Region
