@@ -54,8 +54,8 @@ Public Class OM_rptAssessment
             .OptionText = AP_Branch1.TextSelected + AP_ObjListed1.TextSelected + AP_ItemGrpListed1.TextSelected + AP_ItemListed1.TextSelected
         End With
         DataDetail = New DataTable
-        ' RunSP also reports failure for any exception, so nothing is shown and no error is raised
-        ' here.
+        ' RunSP also reports failure for any exception, after showing its message, so no error is
+        ' raised here.
         If RunSP() = False Then
             Exit Sub
         End If
@@ -111,7 +111,7 @@ Public Class OM_rptAssessment
                 isOK = True
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return isOK
     End Function
