@@ -138,6 +138,7 @@ Public Class OM_rptCosting
             ' Print then stops without touching the grid.
             If Not DataDetail Is Nothing Then RunSP = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 
