@@ -102,9 +102,10 @@ Public Class OM_rptMaterialEnd
                 DataDetail = .ReturnDataTable()
             End With
             ' ReturnDataTable giving Nothing counts as failure. Any exception in this block also
-            ' leaves the result False, and Print then exits without showing anything.
+            ' leaves the result False; its message is shown and Print then exits without a report.
             If Not (DataDetail Is Nothing) Then RunSP = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
     ' <summary>
