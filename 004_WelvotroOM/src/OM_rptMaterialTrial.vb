@@ -47,8 +47,8 @@ Public Class OM_rptMaterialTrial : Inherits JS_Form
             .OptionText = AP_Branch1.TextSelected & AP_ObjListed1.TextSelected & AP_StoreListed1.TextSelected & AP_ItemListed1.TextSelected
         End With
         DataDetail = New DataTable
-        ' RunSP returns False when the call throws or gives Nothing, and Print then stops without
-        ' showing anything.
+        ' RunSP returns False when the call throws or gives Nothing, and Print then stops; a thrown
+        ' error is shown to the user first.
         If Not RunSP() Then Exit Sub
         Select Case _iReturn
             Case 2
@@ -101,6 +101,7 @@ Public Class OM_rptMaterialTrial : Inherits JS_Form
                 RunSP = True
             End If
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, Text)
         End Try
     End Function
     Private Sub Me_Activated(sender As Object, e As EventArgs) Handles Me.Activated
