@@ -131,11 +131,11 @@ Public Class OM_rptProduct
                 .SqlParaAdd("@OutputName", JS_Common.JS_OutputName)
                 DataDetail = .ReturnDataTable()
             End With
-            ' RunSP returns True only when a non-Nothing table came back. Any exception is caught
-            ' and gives False, and Print then stops without showing anything.
+            ' RunSP returns True only when a non-Nothing table came back. Any exception is caught,
+            ' its message is shown and it gives False, and Print then stops without showing the report.
             If Not DataDetail Is Nothing Then bRunSP = True
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return bRunSP
 
