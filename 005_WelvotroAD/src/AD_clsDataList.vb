@@ -149,7 +149,7 @@ Public Class AD_clsDataList
             rowView = ListData.NewRow()
             JS_FixNull(rowView)
         Else
-            rowView = ListData.Rows(ListBind.Position)
+            rowView = CType(ListBind.Current, DataRowView).Row
             If rowView.RowState = DataRowState.Deleted OrElse rowView.RowState = DataRowState.Detached Then
                 ListData.AcceptChanges()
                 rowView = Me.ListPosition()
