@@ -213,8 +213,8 @@ Public Class AD_clsMenuList
     End Function
 
     ''' <summary>
-    ''' Position indexes ListData.Rows directly, so the binding must list rows in table order with
-    ''' no sort or filter. A negative position yields a new, unattached row with nulls fixed by
+    ''' The row is the binding's current item, or ListData.Rows at Position when that item is not
+    ''' a DataRowView. A negative position yields a new, unattached row with nulls fixed by
     ''' JS_FixNull. A deleted or detached row triggers AcceptChanges, which drops deleted rows, and
     ''' then the lookup runs again.
     ''' </summary>
@@ -224,7 +224,8 @@ Public Class AD_clsMenuList
             row = ListData.NewRow
             JS_Data.JS_FixNull(row)
         Else
-            row = ListData.Rows(ListBind.Position)
+            Dim view = TryCast(ListBind.Current, DataRowView)
+            row = If(view IsNot Nothing, view.Row, ListData.Rows(ListBind.Position))
             If row.RowState = DataRowState.Deleted OrElse row.RowState = DataRowState.Detached Then
                 ListData.AcceptChanges()
                 row = ListPosition()
