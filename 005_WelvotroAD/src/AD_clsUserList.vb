@@ -230,7 +230,7 @@ Public Class AD_clsUserList
             Return R
         End If
 
-        R = Me.ListData.Rows(Me.ListBind.Position)
+        R = DirectCast(Me.ListBind.Current, DataRowView).Row
         ' AcceptChanges drops deleted rows and shifts the positions, so the current row is looked
         ' up again.
         If R.RowState = DataRowState.Deleted OrElse R.RowState = DataRowState.Detached Then
