@@ -117,18 +117,23 @@ Public Class AD_frmBranchList
 #Region "Toolbar Event"
     Private Sub btnUpImage_Click(sender As Object, e As EventArgs) Handles btnUpImage.Click
 
-        Dim OFD As New OpenFileDialog
+        Using OFD As New OpenFileDialog
         With OFD
             .Title = "Chọn logo"
             .Filter = "Image Files(*.JPG;*.PNG)|*.JPG;*.PNG"
             .Multiselect = False
             If .ShowDialog = System.Windows.Forms.DialogResult.OK Then
                 If .FileName <> "" Then
+                    Dim Pic As Image
+                    Using FilePic As Image = Image.FromFile(.FileName)
+                        Pic = New Bitmap(FilePic)
+                    End Using
                     ' The logo is shown only when ListPic accepts the image.
-                    If List.ListPic(Image.FromFile(.FileName), False) Then imgLogo.Image = Image.FromFile(.FileName)
+                    If List.ListPic(Pic, False) Then imgLogo.Image = Pic Else Pic.Dispose()
                 End If
             End If
         End With
+        End Using
     End Sub
     Private Sub btnDelImage_Click(sender As Object, e As EventArgs) Handles btnDelImage.Click
         If imgLogo.Image Is Nothing Then Exit Sub
@@ -227,7 +232,7 @@ Public Class AD_frmBranchList
         btnDelImage.Enabled = iStatus = 1
         JS_FindBar1.Enabled = CanClose
         ' The branch ID is locked while editing, so it can only be renamed through btnID.
-        If iStatus = 3 Then txtBranchID.Enabled = False
+        txtBranchID.Enabled = iStatus <> 3
         JS_ActionBar1.AddEnable = JS_IsWelvotro And iStatus <= 1
     End Sub
 
