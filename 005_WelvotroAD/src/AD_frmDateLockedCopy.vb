@@ -33,7 +33,8 @@ Public Class AD_frmDateLockedCopy
     End Sub
     Private Sub btnCopy_Click(sender As Object, e As EventArgs) Handles btnCopy.Click
         Dim _UserID2 As String
-        ' With no rows ticked, the loop does nothing and the success alert still shows.
+        ' With no rows ticked, nothing is copied, no alert is shown and the dialog stays open.
+        If dgvUser.GetSelectedRows.Count = 0 Then Exit Sub
         For i As Integer = 0 To dgvUser.GetSelectedRows.Count - 1
             _UserID2 = dgvUser.GetRowCellValue(dgvUser.GetSelectedRows(i), "UserID")
             ' Stops at the first failed copy. Targets already done keep the copied settings, no
