@@ -51,7 +51,8 @@ Public Class AD_frmHelps1
     End Sub
 
     Private Sub GetFile()
-        With New OpenFileDialog
+        Using dlg As New OpenFileDialog
+        With dlg
             .Title = "Chọn file nội dung"
             .Filter = "Pdf file|*.pdf"
             .Multiselect = False
@@ -64,6 +65,7 @@ Public Class AD_frmHelps1
                 txtPdfFile.Text = .SafeFileName
             End If
         End With
+        End Using
     End Sub
 
 End Class
