@@ -16,8 +16,11 @@ Public Class AD_frmShortcut
         ElseIf e.KeyCode = Keys.Enter Then
             Me.DialogResult = DialogResult.OK
             JS_WaitFormShow()
-            Call Shortcut()
-            JS_WaitFormClose()
+            Try
+                Call Shortcut()
+            Finally
+                JS_WaitFormClose()
+            End Try
         End If
     End Sub
 
