@@ -96,6 +96,7 @@ Public Class AD_frmSupports
             .Recipient.Msg += "<br>Anh/Chị vui lòng không gửi phản hồi vào địa chỉ email này.</p>"
 
             If Not .Send(ListSendMail) Then
+                JS_ShowAlert(Me, "Gửi mail không thành công. Yêu cầu đã được lưu.", "Thông báo . . .")
             End If
         End With
     End Sub
