@@ -73,7 +73,7 @@ Public Class AD_frmUserLine
 
         End With
 
-        IsConnected = JS_SVR.IsConnected
+        IsConnected = AD_SVR.IsConnected
     End Sub
 
     Private Sub ListLoad()
@@ -142,7 +142,7 @@ Public Class AD_frmUserLine
 
     Private Sub Me_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Connected()
-        If Not IsConnected Then Me.Close()
+        If Not IsConnected Then Me.Close() : Exit Sub
 
         Grid()
         ListLoad()
