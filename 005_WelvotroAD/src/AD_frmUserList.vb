@@ -136,8 +136,9 @@ Public Class AD_frmUserList
             .Multiselect = False
             If .ShowDialog <> System.Windows.Forms.DialogResult.OK OrElse .FileName.Equals("") Then Exit Sub
             ' The preview is updated only if the signature was actually stored.
-            If List.SetSignature(Image.FromFile(.FileName)) Then
-                imgSignature.Image = Image.FromFile(.FileName)
+            Dim Bytes As Byte() = System.IO.File.ReadAllBytes(.FileName)
+            If List.SetSignature(Image.FromStream(New System.IO.MemoryStream(Bytes))) Then
+                imgSignature.Image = Image.FromStream(New System.IO.MemoryStream(Bytes))
             End If
         End With
     End Sub
