@@ -91,7 +91,7 @@ Partial Public Class AD_ucMenu
             .Dock = DockStyle.Fill
             .Height = 300
             .BackColor = JS_BackColor
-            .ForeColor = ForeColor
+            .ForeColor = JS_ForeColor
             .ImageList = imlMenu
             .ImageIndex = 0
             .SelectedImageIndex = 2
@@ -186,11 +186,16 @@ Partial Public Class AD_ucMenu
             ' Invoke blocks the worker thread until CallForm finishes on the UI thread.
             Invoke(cb)
         Else
-            JS_WaitFormShow()
-            Dim _Menu As JS_MenuAllow = New JS_MenuAllow() With {.MenuID = node.Name, .MenuName = node.Text}
-            AP_Menu.MenuMdi(_Menu)
-            IsProcessing = False
-            JS_WaitFormClose()
+            Try
+                JS_WaitFormShow()
+                Dim _Menu As JS_MenuAllow = New JS_MenuAllow() With {.MenuID = node.Name, .MenuName = node.Text}
+                AP_Menu.MenuMdi(_Menu)
+            Catch ex As Exception
+                MessageBox.Show(ex.Message)
+            Finally
+                IsProcessing = False
+                JS_WaitFormClose()
+            End Try
         End If
     End Sub
     'Event From Treeview
