@@ -123,7 +123,7 @@ Public Class AD_ucSch
                 Select Case e.Column.Name
 
                     Case "MsgText"
-                        Dim f As New Libs.AP_Remark
+                        Using f As New Libs.AP_Remark
                         With f
                             .Remark = Row.Item(dgvMsg.FocusedColumn.Name)
                             If .ShowDialog() = System.Windows.Forms.DialogResult.OK Then
@@ -131,6 +131,7 @@ Public Class AD_ucSch
                                 Row.Item(dgvMsg.FocusedColumn.Name) = .Remark
                             End If
                         End With
+                        End Using
 
                     Case "EntryID"
 
@@ -227,7 +228,7 @@ Public Class AD_ucSch
                 If dgvMsg.GetSelectedRows.Count <= 0 Then
 
                     Dim Row As DataRow = dgvMsg.GetDataRow(dgvMsg.FocusedRowHandle)
-                    Msg.MsgUp(Row!iRowID, Flag)
+                    If Row IsNot Nothing Then Msg.MsgUp(Row!iRowID, Flag)
 
                 Else
 
@@ -246,7 +247,7 @@ Public Class AD_ucSch
 
             Case "Reply"
 
-                Dim f As New AP.AP_frmMsg
+                Using f As New AP.AP_frmMsg
                 With f
                     .PRowID = dgvMsg.GetRowCellValue(sender.RowIndex, "MRowID")
                     .MenuID = dgvMsg.GetRowCellValue(sender.RowIndex, "MenuID")
@@ -267,6 +268,7 @@ Public Class AD_ucSch
                         End If
                     End If
                 End With
+                End Using
 
         End Select
 
