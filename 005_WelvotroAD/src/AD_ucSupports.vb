@@ -108,7 +108,7 @@ Public Class AD_ucSupports
             End If
             .InstantCreated 
         End With
-        IsConnected  = JS_Common.JS_SVR.IsConnected 
+        IsConnected  = AD_SVR.IsConnected 
         If Not IsConnected  Then Exit Sub
 
         With JS_ActionBar1
@@ -166,7 +166,7 @@ Public Class AD_ucSupports
         zDr = dgvList.GetDataRow(dgvList.FocusedRowHandle )
         If zDr ("iClosed") > 0  Then Exit Sub
 
-        If dgvDetail.SelectedRowsCount  < 0 Then Exit Sub
+        If dgvDetail.SelectedRowsCount  < 1 Then Exit Sub
         Dim zDrDetail As DataRow 
         zDrDetail = dgvDetail.GetFocusedDataRow
         ' Only the author of a post may edit it.
@@ -195,7 +195,7 @@ Public Class AD_ucSupports
             Dim zDr As DataRow 
             zDr = dgvList.GetDataRow(dgvList.FocusedRowHandle )
             If Not (zDr("iClosed") > 0) Then
-                If Not (dgvDetail.SelectedRowsCount < 0) Then
+                If Not (dgvDetail.SelectedRowsCount < 1) Then
                     Dim zDrDetail As DataRow 
                     zDrDetail = dgvDetail.GetFocusedDataRow
 
@@ -266,6 +266,7 @@ Public Class AD_ucSupports
             If zDr ("iClosed") > 0  Then Exit Sub
             
             SupportsClosed 
+            SupportsLoad 
         Else
             SupportsLoad 
             ' Refreshes the cards for whatever thread is focused after the list reload.
