@@ -116,6 +116,7 @@ Public Class AP_frmAuditLog
             .MenuAllow.ParaFR.MenuID = dr("MenuID")
             .MenuAllow.ParaFR.MRowID = dr("MRowID")
             .ShowDialog()
+            .Dispose()
         End With
     End Sub
 
