@@ -348,7 +348,7 @@ Partial Class AP_ucSetup
         Me.nudiApp.IsCanEdit = True
         Me.nudiApp.Location = New System.Drawing.Point(364, 76)
         Me.nudiApp.MaxValue = New Decimal(New Integer() {3, 0, 0, 0})
-        Me.nudiApp.MinValue = New Decimal(New Integer() {1, 0, 0, 0})
+        Me.nudiApp.MinValue = New Decimal(New Integer() {0, 0, 0, 0})
         Me.nudiApp.Name = "nudiApp"
         Me.nudiApp.Properties.AllowNullInput = DevExpress.Utils.DefaultBoolean.[False]
         Me.nudiApp.Properties.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
