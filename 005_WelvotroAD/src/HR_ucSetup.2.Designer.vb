@@ -1209,7 +1209,7 @@ Partial Class HR_ucSetup
         Me.nudiSeniority2.FormatString = "N0"
         Me.nudiSeniority2.IsCanEdit = True
         Me.nudiSeniority2.Location = New System.Drawing.Point(169, 53)
-        Me.nudiSeniority2.MaxValue = New Decimal(New Integer() {2, 0, 0, 0})
+        Me.nudiSeniority2.MaxValue = New Decimal(New Integer() {3, 0, 0, 0})
         Me.nudiSeniority2.MinValue = New Decimal(New Integer() {1, 0, 0, 0})
         Me.nudiSeniority2.Name = "nudiSeniority2"
         Me.nudiSeniority2.Properties.AllowNullInput = DevExpress.Utils.DefaultBoolean.[False]
