@@ -120,9 +120,10 @@ Public Class YY_rptAction
                 DataList = .ReturnDataTable
             End With
 
-            ' Any exception leaves the result False, so Print stops without a message.
+            ' Any exception leaves the result False, so Print stops after showing the error.
             If DataList IsNot Nothing Then RunSP = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
     End Function
