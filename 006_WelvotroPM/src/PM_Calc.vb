@@ -135,6 +135,11 @@ Public Class PM_Calc
                     OrglCalc.BaseAmt = .Item("BaseAmtDis")
                     OrglCalc.Calc(0)
                     .Item("OrglAmtDis") = OrglCalc.OrglAmt
+                    If .Item("OrglAmt") <> 0 Then
+                        .Item("PercentDis") = .Item("OrglAmtDis") / .Item("OrglAmt") * 100
+                    Else
+                        .Item("PercentDis") = 0
+                    End If
                 End With
         End Select
 
