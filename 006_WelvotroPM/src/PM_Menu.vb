@@ -67,9 +67,10 @@ Public Module PM_Menu
         For Each selectType In types
             ' Only direct subclasses of JS_Form are collected. Deeper descendants are skipped.
             If selectType.BaseType Is GetType(Welvotro.Libs.JS_Form) Then
+                Dim frm As Welvotro.Libs.JS_Form = Nothing
                 Try
                     ' Needs a parameterless constructor. Any exception skips just this type.
-                    Dim frm = TryCast(Activator.CreateInstance(Type.GetType(selectType.FullName)), Welvotro.Libs.JS_Form)
+                    frm = TryCast(Activator.CreateInstance(Type.GetType(selectType.FullName)), Welvotro.Libs.JS_Form)
                     With frm.Lang
                         .GetText(frm)
                         ' A failed delete or save ends the whole scan, so later forms are not
@@ -79,6 +80,8 @@ Public Module PM_Menu
                     End With
                     frm.Close()
                 Catch ex As Exception
+                Finally
+                    If frm IsNot Nothing Then frm.Dispose()
                 End Try
             End If
         Next
