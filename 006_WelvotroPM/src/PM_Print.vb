@@ -15,7 +15,7 @@ Public Module PM_Print
             Case "PM62" : PRcomp(paraFR)
             Case "PM63" : PRorder(paraFR)
             Case "PM81" : POTrial(paraFR)
-            Case "PM81" : POTrial(paraFR)
+            Case "PM85" : POparent(paraFR)
             Case "PM83" : PODev(paraFR)
         End Select
     End Sub
