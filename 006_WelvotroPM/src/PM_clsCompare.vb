@@ -193,6 +193,7 @@ Public Class PM_clsCompare
             .MenuAllow.ParaFR.EntryID = ro.Item("EntryID")
             .MenuAllow.ParaFR.SessionID = SessionID
             .ShowDialog()
+            .Dispose()
         End With
     End Sub
 
@@ -327,6 +328,7 @@ Public Class PM_clsCompare
 
                     .Data = dt
                     .ShowDialog()
+                    .Dispose()
                 End With
                 Return True
             End If
