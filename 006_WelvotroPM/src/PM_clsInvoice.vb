@@ -365,7 +365,7 @@ Public Class PM_clsInvoice
             .SqlParaAdd("@MRowID", dr_Save.Item("MRowID"))
             Dim dt_Temp As DataTable = .ReturnDataTable()
             If Not dt_Temp Is Nothing AndAlso dt_Temp.Rows.Count > 0 Then
-                Dim frm As New AP.AP_frmShowData
+                Using frm As New AP.AP_frmShowData
                 With frm
                     .GridID = "INVDC"
                     .Data = dt_Temp
@@ -377,6 +377,7 @@ Public Class PM_clsInvoice
                     If .Result = 2 Then Return False
                     Return True
                 End With
+                End Using
             Else
                 Return False
             End If
