@@ -239,7 +239,7 @@ Public Class PM_clsOrder
             Result = ListData.NewRow
             JS_Data.JS_FixNull(Result)
         Else
-            Result = ListData.Rows(ListBind.Position)
+            Result = CType(ListBind.Current, DataRowView).Row
             ' A deleted row can still sit at the bound position. AcceptChanges removes it, and
             ' the recursive call then reads whatever row now holds that position.
             If Result.RowState = DataRowState.Deleted OrElse Result.RowState = DataRowState.Detached Then
