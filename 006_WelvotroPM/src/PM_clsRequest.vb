@@ -199,7 +199,7 @@ Public Class PM_clsRequest
             dr = ListData.NewRow
             JS_FixNull(dr)
         Else
-            dr = CType(ListData.Rows(ListBind.Position), DataRow)
+            dr = CType(ListBind.Current, DataRowView).Row
             If dr.RowState = DataRowState.Deleted OrElse dr.RowState = DataRowState.Detached Then
                 ListData.AcceptChanges()
                 dr = ListPosition()
