@@ -475,7 +475,7 @@ L0:
 
                 With QtyCalc
                     If .IsCalculating Then
-                        GoTo L1
+                        Exit Sub
                     Else
                         .IsCalculating = True
                     End If
@@ -615,7 +615,10 @@ L1:
         If Me.iStatus > 1 Then Exit Sub
         If tabList.SelectedTabPage IsNot pageDoc Then Exit Sub
 
-        btnAutoID.Enabled = Me.iStatus = 1
+        ' The branch combo is bound after txtMRowID and still shows the previous row here, so the
+        ' current row's branch is looked up.
+        Dim drBranch As DataRow = cmbBranchID(List.ListPosition()("BranchID").ToString)
+        btnAutoID.Enabled = Me.iStatus = 1 AndAlso drBranch IsNot Nothing AndAlso CBool(drBranch("IsEdit"))
 
         ItemLoad(False)
     End Sub
