@@ -57,7 +57,7 @@ Public Class PM_frmFrameworkPI
         DataLoad()
 
         ListBind()
-        JS_ActionBar1.EditEnable = Libs.JS_Common.JS_IsRootUser
+        JS_ActionBar1.EditEnable = (iStatus = 1 AndAlso Libs.JS_Common.JS_IsRootUser)
     End Sub
 #End Region
 
