@@ -342,6 +342,7 @@ Partial Public Class PM_frmInvoice
             ' gives 1, Jan 1 to Jan 31 gives 0.
             If DateDiff(DateInterval.Month, cldDocumentDate.DateTime, cldInvDate.DateTime) <> 0 Then
                 JS_Common.JS_ErrorPro.SetError(cldInvDate, "Ngày chứng từ và Ngày hóa đơn phải cùng tháng.")
+                GoTo ExitSave
             End If
         End If
 
