@@ -114,6 +114,10 @@ Partial Public Class PM_frmInvoice
 
 L0:
                 ' Reached both after a normal run and after an error.
+                If Err.Number <> 0 Then
+                    XtraMessageBox.Show(Err.Description, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Err.Clear()
+                End If
                 Calc.IsCalculating = False
         End Select
 
@@ -195,8 +199,11 @@ L0:
     Private Sub txtMRowID_TextChanged(sender As Object, e As EventArgs) Handles txtMRowID.TextChanged
         If iStatus > 1 Then Return
         If Not tabList.SelectedTabPage Is pageDoc Then Return
-        ' Renumbering is offered only when a saved record is shown.
-        btnAutoID.Enabled = iStatus = 1
+        ' Renumbering is offered only when a saved record of a branch whose IsEdit is set is shown.
+        ' The branch combo is bound after txtMRowID and still shows the previous row here, so the
+        ' current row's branch is looked up.
+        Dim drBranch As DataRow = cmbBranchID(List.ListPosition()("BranchID").ToString)
+        btnAutoID.Enabled = iStatus = 1 AndAlso drBranch IsNot Nothing AndAlso CBool(drBranch("IsEdit"))
         Call ItemLoad()
     End Sub
     Private Sub tabList_SelectedPageChanged(sender As Object, e As DevExpress.XtraTab.TabPageChangedEventArgs) Handles tabList.SelectedPageChanged
