@@ -133,7 +133,7 @@ Partial Public Class PM_frmInvoice
 
         flpTools.Options.CloseOnOuterClick = False
 
-        Dim _fPI As New PM_frmInvoiceGPI
+        Using _fPI As New PM_frmInvoiceGPI
         With _fPI
             .iData = cmbiData.Text
             .ObjectID = slkObjectID.Text
@@ -148,6 +148,7 @@ Partial Public Class PM_frmInvoice
                 PI_Load()
             End If
         End With
+        End Using
 
         flpTools.Options.CloseOnOuterClick = True
     End Sub
@@ -186,6 +187,7 @@ Partial Public Class PM_frmInvoice
         Try
             Dev.EntryPost(List.ListPosition)
         Catch ex As Exception
+            MessageBox.Show(Me, ex.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 End Class
