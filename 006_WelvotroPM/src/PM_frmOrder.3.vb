@@ -416,6 +416,10 @@ NoAdd:
                 dr.SetColumnError("QtyUM1", "Dữ liệu sai sai rồi.")
                 dr.SetColumnError("QtyUM3", "Dữ liệu sai sai rồi.")
             End If
+            If dr.Item("QtyUM2") * dr.Item("QtyUM3") < 0 Then
+                dr.SetColumnError("QtyUM2", "Dữ liệu sai sai rồi.")
+                dr.SetColumnError("QtyUM3", "Dữ liệu sai sai rồi.")
+            End If
 
             'DevDate >= OrderDate
             If DateDiff(DateInterval.Day, cldOrderDate.DateTime, dr.Item("DevDate")) < 0 Then
