@@ -138,7 +138,7 @@ Public Class PM_frmOrderCSO
                 Return False
             End If
         Else
-            If dgbItem.GetSelectedRows().Count <= 0 Then
+            If dgbItem.CheckSelection.SelectedRows.Count <= 0 Then
                 JS_PrintBar1.Msg = "Anh/Chị phải chọn ít nhất 1 dòng."
                 Return False
             End If
@@ -192,7 +192,7 @@ Public Class PM_frmOrderCSO
         Select Case e.Column.Name
             Case "DevDate"
                 Dim dr = dgbItem.GetDataRow(e.RowHandle)
-                If dr("QtyUM1RM") <= 1 Then Return
+                If dr("QtyUM1RM") <= 0 Then Return
                 ' DevDate is before today, so the line is past due. Only the DevDate cell is
                 ' painted.
                 If DateDiff(DateInterval.Day, Today, dr("DevDate")) < 0 Then
