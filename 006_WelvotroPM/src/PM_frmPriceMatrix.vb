@@ -464,7 +464,10 @@ Public Class PM_frmPriceMatrix
         ' being added or edited are never reloaded over.
         If iStatus > 1 Then Exit Sub
         If Not tabList.SelectedTabPage Is pageDoc Then Exit Sub
-        btnAutoID.Enabled = iStatus = 1
+        ' The branch combo is bound after txtMRowID and still shows the previous row here, so the
+        ' current row's branch is looked up.
+        Dim drBranch As DataRow = cmbBranchID(List.ListPosition()("BranchID").ToString)
+        btnAutoID.Enabled = iStatus = 1 AndAlso drBranch IsNot Nothing AndAlso CBool(drBranch("IsEdit"))
         DetailLoad()
     End Sub
     Private Sub tabList_SelectedPageChanged(ByVal sender As System.Object, ByVal e As DevExpress.XtraTab.TabPageChangedEventArgs) Handles tabList.SelectedPageChanged
@@ -759,7 +762,8 @@ Public Class PM_frmPriceMatrix
             .Excel = MenuAllow.MenuID & "I.xlsx"
         End With
         If NewFrm.ShowDialog = Windows.Forms.DialogResult.OK Then
-            ' An error during import jumps to L0 so the wait form is still closed.
+            ' An error during import jumps to L0 so the wait form is still closed and the error is
+            ' shown.
             On Error GoTo L0
             JS_WaitFormShow()
             List.ItemExcel()
@@ -767,6 +771,9 @@ Public Class PM_frmPriceMatrix
             flpTools.HidePopup()
 L0:
             JS_WaitFormClose()
+            If Err.Number <> 0 Then
+                MsgBox(Err.Description, MsgBoxStyle.Exclamation)
+            End If
         End If
         flpTools.Options.CloseOnOuterClick = True
     End Sub
