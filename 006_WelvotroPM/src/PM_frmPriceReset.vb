@@ -12,6 +12,7 @@ Public Class PM_frmPriceReset : Inherits Libs.JS_Form
 
     Private Property Calc As New PM_Calc(False)
     Private Property IsChanged As Boolean = False
+    Private Property IsSaveFailed As Boolean = False
     Private Sub IniForm()
         Dim _Layout As New Libs.JS_GridLayout
         With _Layout
@@ -134,6 +135,7 @@ Public Class PM_frmPriceReset : Inherits Libs.JS_Form
         ' current TransID with rows loaded under other filters, so the user must reload first.
         If IsChanged Then Exit Sub
         Call DetailSave()
+        If IsSaveFailed Then Exit Sub
 
         ' If posting fails, the grid is not reloaded and no success message is shown.
         If Not Post() Then Exit Sub
@@ -164,6 +166,7 @@ Public Class PM_frmPriceReset : Inherits Libs.JS_Form
         ' A new session ID for each save batch: every row written below shares it, and Post
         ' applies only that session, so DetailSave must run before Post.
         SessionID = JS_NewID()
+        IsSaveFailed = False
         Dim _Detail As DataRow
         ' Only checked rows are saved. CalcAmt() checks the valid rows, and the user can uncheck
         ' any before saving.
@@ -174,6 +177,7 @@ Public Class PM_frmPriceReset : Inherits Libs.JS_Form
             If _Detail("CostUM1") = _Detail("CostUM") Then Continue For
             If _Detail("CostUM1") <> 0 AndAlso _Detail("CostUM") = 0 Then Continue For
             Call DetailSave(_Detail)
+            If IsSaveFailed Then Exit For
         Next
     End Sub
     Private Sub DetailSave(_Row As Object)
@@ -193,7 +197,7 @@ Public Class PM_frmPriceReset : Inherits Libs.JS_Form
             .SqlParaAdd("@BaseAmtBefVat", _Row("BaseAmtBefVat"))
             .SqlParaAdd("@OrglAmtVat", _Row("OrglAmtVat"))
             .SqlParaAdd("@BaseAmtVat", _Row("BaseAmtVat"))
-            .ExecNonTrans()
+            If Not .ExecNonTrans() Then IsSaveFailed = True
         End With
     End Sub
     Private Function Post() As Boolean
