@@ -90,6 +90,9 @@ Partial Public Class PM_frmReceive
             If R.Item("QtyUM1") * R.Item("QtyUM3") < 0 Then
                 R.SetColumnError("QtyUM1", "Dữ liệu sai sai rồi.") : R.SetColumnError("QtyUM3", "Dữ liệu sai sai rồi.")
             End If
+            If R.Item("QtyUM2") * R.Item("QtyUM3") < 0 Then
+                R.SetColumnError("QtyUM2", "Dữ liệu sai sai rồi.") : R.SetColumnError("QtyUM3", "Dữ liệu sai sai rồi.")
+            End If
             If R.Item("VatID").Equals("") Then
                 R.SetColumnError("VatID", "Ô (Cell) này bắt buộc nhập.")
                 dgvItem.Columns("VatID").Visible = True
@@ -109,6 +112,7 @@ Partial Public Class PM_frmReceive
         ' Below status 2 an edited cell triggers no lookup or recalculation.
         If iStatus <= 1 Then Exit Sub
         Dim aRow As DataRow = dgvItem.GetDataRow(e.RowHandle) : If aRow Is Nothing Then Exit Sub
+        Dim aNested As Boolean = False
         Select Case e.Column.Name
             Case "ItemID", "AbcID"
                 Dim aLkupEdit As JS_SearchX = TryCast(dgvItem.Columns(e.Column.Name).ColumnEdit, JS_SearchX)
@@ -153,7 +157,7 @@ Partial Public Class PM_frmReceive
                 On Error GoTo LineError
                 ' While Calc is writing values, change events raised by those writes skip the
                 ' recalculation.
-                With Calc : If .IsCalculating Then GoTo LineError
+                With Calc : If .IsCalculating Then aNested = True : GoTo LineError
                     .OrglCalc.OrglID = cmbOrglID.Text : .OrglCalc.OrglRate = nudOrglRate.Value
                     ' Exactly one of the two calculations runs, chosen by IsScale.
                     If aRow!IsScale Then .CalcAmt(aRow, e.Column.Name)
@@ -162,7 +166,7 @@ Partial Public Class PM_frmReceive
                 Call ItemAdd(0)
             Case "UMID", "QtyUM", "CostUM", "OrglAmt", "BaseAmt", "VatID", "OrglAmtVat", "BaseAmtVat"
                 On Error GoTo LineError
-                With Calc : If .IsCalculating Then GoTo LineError
+                With Calc : If .IsCalculating Then aNested = True : GoTo LineError
                     .OrglCalc.OrglID = cmbOrglID.Text : .OrglCalc.OrglRate = nudOrglRate.Value
                     .CalcQty(aRow, e.Column.Name, True)
                 End With
@@ -172,7 +176,7 @@ Partial Public Class PM_frmReceive
 ' current.
 LineError:
         dgvItem.UpdateSummary()
-        Calc.IsCalculating = False
+        If Not aNested Then Calc.IsCalculating = False
     End Sub
 
     Private Sub dgvItem_RowCopied(sender As Object, e As EventArgs) Handles dgvItem.RowCopied, dgvTax.RowCopied
