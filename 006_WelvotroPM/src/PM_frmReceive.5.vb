@@ -218,7 +218,7 @@ Err_Volum:
         txtInvSeri.Text = slkDebtObjID.GetColumnValue("InvSeri", "")
 
         chkIsImport.Checked = slkDebtObjID.GetColumnValue("IsOversea", 0)
-        If slkDebtObjID.GetColumnValue("IsNoneVat", 0) Then chkIsNoneVat.Checked = False
+        If slkDebtObjID.GetColumnValue("IsNoneVat", 0) Then chkIsNoneVat.Checked = True
 
         ' A configured default debt account takes precedence over the debt object's own account.
         If DefaultPM.DebtAcctID1.Equals("") Then
