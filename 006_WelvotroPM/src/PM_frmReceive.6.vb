@@ -418,8 +418,9 @@ Partial Public Class PM_frmReceive
     End Sub
 
     Private Sub SB_Load()
-        ' Any error jumps to the label, which only closes the wait form. The remaining steps,
-        ' including the grid rebind, are then skipped without a message.
+        ' Any error jumps to the label, which closes the wait form and shows the error. The
+        ' remaining steps, including the grid rebind, are then skipped.
+        Dim sErr As String = ""
         On Error GoTo 1
         JS_WaitFormShow()
 
@@ -450,13 +451,16 @@ Partial Public Class PM_frmReceive
 
         dgcItem.DataSource = List.ItemBind
         dgcTax.DataSource = List.ItemBind
-1:      JS_WaitFormClose()
+1:      sErr = Err.Description
+        JS_WaitFormClose()
+        If sErr <> "" Then XtraMessageBox.Show(sErr)
     End Sub
 
     ''' <summary>
     ''' Unlike SB_Load, every row is recalculated through CalcQty from CostUM.
     ''' </summary>
     Private Sub BS_Load()
+        Dim sErr As String = ""
         On Error GoTo 1
         JS_WaitFormShow()
 
@@ -481,7 +485,9 @@ Partial Public Class PM_frmReceive
 
         dgcItem.DataSource = List.ItemBind
         dgcTax.DataSource = List.ItemBind
-1:      JS_WaitFormClose()
+1:      sErr = Err.Description
+        JS_WaitFormClose()
+        If sErr <> "" Then XtraMessageBox.Show(sErr)
     End Sub
 
     Private Sub CustomHeaderButtonClick(ByVal sender As Object, ByVal e As DevExpress.XtraTab.ViewInfo.CustomHeaderButtonEventArgs) Handles tabDetail.CustomHeaderButtonClick
