@@ -12,7 +12,7 @@ Partial Public Class PM_frmReceive
         Dim Excel As New Libs.AP_ImportExcel With {.Excel = MenuAllow.MenuID & "D.xlsx"}
         If Excel.ShowDialog() = DialogResult.OK Then
             ' Any error jumps to ErrHandler, and a successful run falls through to the same label,
-            ' so the wait form closes either way.
+            ' so the wait form closes either way; an error is then shown.
             On Error GoTo ErrHandler
             Libs.JS_Funs.JS_WaitFormShow()
             List.ItemExcel()
@@ -27,6 +27,7 @@ Partial Public Class PM_frmReceive
                 dgcItem.DataSource = List.ItemBind : dgcTax.DataSource = List.ItemBind
             End With
 ErrHandler:    Libs.JS_Funs.JS_WaitFormClose()
+            If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation)
         End If
         flpTools.Options.CloseOnOuterClick = True
     End Sub
@@ -41,7 +42,7 @@ ErrHandler:    Libs.JS_Funs.JS_WaitFormClose()
                 ' taken as the one ItemAdd just appended.
                 For i As Integer = 0 To ListCur.Count - 1
                     ItemAdd(1)
-                    dgvItem.SetRowCellValue(List.ItemData.Rows.Count - 1, "ItemID", ListCur(i))
+                    dgvItem.SetRowCellValue(ItemRowHandle(List.ItemData.Rows(List.ItemData.Rows.Count - 1)), "ItemID", ListCur(i))
                 Next
 
                 ' Drop rows whose ItemID is still empty after the selection is applied.
@@ -51,6 +52,13 @@ ErrHandler:    Libs.JS_Funs.JS_WaitFormClose()
 
         flpTools.Options.CloseOnOuterClick = True
     End Sub
+
+    Private Function ItemRowHandle(dr As DataRow) As Integer
+        For h As Integer = 0 To dgvItem.DataRowCount - 1
+            If dgvItem.GetDataRow(h) Is dr Then Return h
+        Next
+        Return DevExpress.XtraGrid.GridControl.InvalidRowHandle
+    End Function
 
     Private Sub txtPOID_KeyDown(sender As Object, e As KeyEventArgs) Handles txtPOID.KeyDown
         If e.KeyCode = Keys.Enter Then btnPOID_Click(btnPOID, New System.EventArgs)
@@ -168,7 +176,7 @@ ErrHandler:    Libs.JS_Funs.JS_WaitFormClose()
             Try
                 Dev.EntryPost(List.ListPosition())
             Catch ex As Exception
-
+                Libs.JS_Funs.JS_MsgBox(ex.Message, MsgBoxStyle.OkOnly, Libs.JS_MsgImage.Information, Libs.JS_MsgButton.OK)
             End Try
         End If
     End Sub
