@@ -232,7 +232,7 @@ Public Class PM_frmReceiveCP
     ''' <summary>
     ''' The DoWork handler calls this on a worker thread, and InvokeRequired sends the whole call
     ''' back to the UI thread, so posting runs there. An exception from EntryPost is caught and
-    ''' dropped; the saved voucher stays saved either way.
+    ''' shown to the user; the saved voucher stays saved either way.
     ''' </summary>
     Private Sub CallPost()
         If InvokeRequired Then
@@ -243,6 +243,7 @@ Public Class PM_frmReceiveCP
             Try
                 Call Dev.EntryPost(BranchID, List.CPmRowID, List.CPDate)
             Catch ex As Exception
+                MessageBox.Show("Ghi sổ chứng từ không thành công." & vbCrLf & ex.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
             End Try
         End If
