@@ -224,8 +224,8 @@ Public Class PM_frmReceiveGIR
         Select Case e.Column.Name
             Case "DevDate"
                 Dim DataRow As DataRow = dgbItem.GetDataRow(e.RowHandle)
-                ' Lines with a remaining quantity of 1 or less are never highlighted.
-                If DataRow.Item("QtyUM1RM") <= 1 Then Exit Sub
+                ' Lines with a remaining quantity of 0 or less are never highlighted.
+                If DataRow.Item("QtyUM1RM") <= 0 Then Exit Sub
                 ' A negative day difference means the delivery date is before today.
                 If DateDiff(DateInterval.Day, Today, CDate(DataRow.Item("DevDate"))) < 0 Then
                     e.Appearance.BackColor = Color.Tomato
