@@ -203,7 +203,7 @@ Public Class PM_frmReceiveGPO : Inherits JS_Form
         Select Case e.Column.Name
             Case "DevDate"
                 Dim iRow As DataRow = dgbItem.GetDataRow(e.RowHandle)
-                If iRow("QtyUM0RMS") <= 1 Then Exit Sub
+                If iRow("QtyUM0RMS") <= 0 Then Exit Sub
                 ' DateDiff counts days from today to DevDate, so a negative result means the
                 ' delivery date has already passed; today itself is not coloured.
                 If DateDiff(DateInterval.Day, Today, CDate(iRow("DevDate"))) < 0 Then
