@@ -44,7 +44,7 @@ Partial Public Class PM_frmReceive
                 If Not chkIsNoneVat.Checked Then
                     ' DateDiff by month counts calendar boundaries, so 31 Jan against 1 Feb is 1
                     ' and is flagged.
-                    If DateDiff(DateInterval.Month, cldDocumentDate.DateTime, cldInvDate.DateTime) <> 0 Then JS_Common.JS_ErrorPro.SetError(cldInvDate, "Ngày chứng từ và Ngày hóa đơn phải cùng tháng.")
+                    If DateDiff(DateInterval.Month, cldDocumentDate.DateTime, cldInvDate.DateTime) <> 0 Then JS_Common.JS_ErrorPro.SetError(cldInvDate, "Ngày chứng từ và Ngày hóa đơn phải cùng tháng.") : GoTo L0
                 End If
             End If
             ' Project and job become required only when the debit account's IsProj or IsJob column
