@@ -111,7 +111,7 @@ Err_Renamed:
                         .Item("SOID") = ""
                     End With
                 Else
-                    Dim fLS As New AP_frmPrintList
+                    Using fLS As New AP_frmPrintList
                     With fLS
                         With .Listed
                             .SessionID = JS_NewID()
@@ -135,6 +135,7 @@ Err_Renamed:
                             End With
                         End If
                     End With
+                    End Using
                 End If
             Case Else
                 Dim objRemark As New AP_Remark
@@ -289,7 +290,10 @@ NotFocus:
         ' lines are kept.
         If iStatus <= 1 Then
             If Not tabList.SelectedTabPage Is pageDoc Then Exit Sub
-            btnAutoID.Enabled = iStatus = 1
+            ' The branch combo is bound after txtMRowID and still shows the previous row here, so the
+            ' current row's branch is looked up.
+            Dim drBranch As DataRow = cmbBranchID(List.ListPosition()("BranchID").ToString)
+            btnAutoID.Enabled = iStatus = 1 AndAlso drBranch IsNot Nothing AndAlso CBool(drBranch("IsEdit"))
             ItemLoad(False)
         End If
     End Sub
