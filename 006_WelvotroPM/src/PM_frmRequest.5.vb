@@ -404,8 +404,8 @@ Partial Public Class PM_frmRequest
 
         If frm.ShowDialog() = DialogResult.OK Then
 
-            ' Any error from here on jumps to EditErr, so the wait form still closes and the
-            ' flyout option is restored. The label is also reached on the normal path.
+            ' Any error from here on jumps to EditErr, so the wait form still closes, the error is
+            ' shown and the flyout option is restored. The label is also reached on the normal path.
             On Error GoTo EditErr
 
             Libs.JS_Funs.JS_WaitFormShow()
@@ -419,6 +419,7 @@ Partial Public Class PM_frmRequest
 
 EditErr:
             Libs.JS_Funs.JS_WaitFormClose()
+            If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation)
         End If
         flpTools.Options.CloseOnOuterClick = True
     End Sub
