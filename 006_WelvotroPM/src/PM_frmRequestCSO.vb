@@ -156,7 +156,7 @@ Public Class PM_frmRequestCSO
 				Return False
 			End If
 		Else
-			If Not (dgbItem.GetSelectedRows.Count > 0) Then
+			If Not (dgbItem.CheckSelection.SelectedRows.Count > 0) Then
 				JS_PrintBar1.Msg = "Anh/Chị phải chọn ít nhất 1 dòng."
 				Return False
 			End If
@@ -212,7 +212,7 @@ Public Class PM_frmRequestCSO
         Select Case e.Column.Name
             Case "DevDate"
                 Dim dr As DataRow = dgbItem.GetDataRow(e.RowHandle)
-                If dr("QtyUM1RM") <= 1 Then Exit Sub
+                If dr("QtyUM1RM") <= 0 Then Exit Sub
                 ' A negative day difference means the delivery date is already past; for example,
                 ' a date of yesterday gives -1 and the cell is painted.
                 If DateDiff(DateInterval.Day, Today, dr("DevDate")) < 0 Then
