@@ -151,9 +151,9 @@ Public Class PM_frmRequestGSO
         Select Case e.Column.Name
             Case "DevDate"
                 Dim dr As DataRow = dgbItem.GetDataRow(e.RowHandle)
-                ' Rows with a remaining quantity of 1 or less are never highlighted, even when
+                ' Rows with a remaining quantity of 0 or less are never highlighted, even when
                 ' overdue.
-                If dr("QtyUM1RM") <= 1 Then Exit Sub
+                If dr("QtyUM1RM") <= 0 Then Exit Sub
                 ' A negative day count means DevDate is before today. A delivery due yesterday
                 ' gives -1 and turns red, while one due today gives 0 and does not.
                 If DateDiff(DateInterval.Day, Today, CDate(dr("DevDate"))) < 0 Then
