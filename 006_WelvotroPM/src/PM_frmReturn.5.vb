@@ -61,6 +61,7 @@ Partial Public Class PM_frmReturn
             ' while 1 Jan and 31 Jan give 0.
             If Not chkIsNoneVat.Checked AndAlso Not DateDiff(DateInterval.Month, cldDocumentDate.DateTime, cldInvDate.DateTime) = 0 Then
                 JS_ErrorPro.SetError(cldInvDate, "Ngày chứng từ và Ngày hóa đơn phải cùng tháng.")
+                GoTo ExitSave
             End If
         End If
 
