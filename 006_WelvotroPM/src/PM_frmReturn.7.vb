@@ -234,7 +234,7 @@ L0:
         chkIsImport.Checked = slkDebtObjID.GetColumnValue("IsOversea", 0)
 
         If slkDebtObjID.GetColumnValue("IsNoneVat", 0) Then
-            chkIsNoneVat.Checked = False
+            chkIsNoneVat.Checked = True
         End If
 
         ' The debt account comes from the partner only when no default is set up.
