@@ -253,6 +253,7 @@ Partial Public Class PM_frmReturn
         ' reloaded.
         dgcItem.DataSource = List.ItemBind : dgcTax.DataSource = List.ItemBind
 L0:     JS_WaitFormClose()
+        If Err.Number <> 0 Then JS_ActionBar1.MsgSet = Err.Description
     End Sub
 
     Private Sub BS_Load()
@@ -267,6 +268,7 @@ L0:     JS_WaitFormClose()
         End With
         dgcItem.DataSource = List.ItemBind : dgcTax.DataSource = List.ItemBind
 L0:     JS_WaitFormClose()
+        If Err.Number <> 0 Then JS_ActionBar1.MsgSet = Err.Description
     End Sub
 
     Private Sub CustomHeaderButtonClick(sender As Object, e As DevExpress.XtraTab.ViewInfo.CustomHeaderButtonEventArgs) Handles tabDetail.CustomHeaderButtonClick
@@ -375,6 +377,7 @@ L0:     JS_WaitFormClose()
                 Next
             End With : dgcItem.DataSource = List.ItemBind : dgcTax.DataSource = List.ItemBind
 L0:         JS_WaitFormClose()
+            If Err.Number <> 0 Then JS_ActionBar1.MsgSet = Err.Description
         End If : flpTools.Options.CloseOnOuterClick = True
     End Sub
 
