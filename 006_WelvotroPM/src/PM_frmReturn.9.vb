@@ -157,6 +157,7 @@ Partial Public Class PM_frmReturn
                 ' on the UI thread.
                 Dev.EntryPost(List.ListPosition)
             Catch ex As Exception
+                XtraMessageBox.Show(Me, ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
             End Try
         End If
