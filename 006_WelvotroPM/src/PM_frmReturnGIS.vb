@@ -207,8 +207,8 @@ Public Class PM_frmReturnGIS
         Select Case e.Column.Name
             Case "DevDate"
                 Dim dr As DataRow = dgbItem.GetDataRow(e.RowHandle)
-                ' Lines with a remaining quantity of 1 or less are never highlighted.
-                If dr("QtyUM1RM") <= 1 Then Exit Sub
+                ' Lines with no remaining quantity are never highlighted.
+                If dr("QtyUM1RM") <= 0 Then Exit Sub
 
                 ' A negative result means the delivery date is already past. For example, a date
                 ' one day ago gives -1.
