@@ -41,12 +41,11 @@ Public Class PM_prtVoucherPO
 
         Select Case SetupAD.CZID
             Case "PMP"
+                nudMargin.Value = 5
             Case Else
                 lblMargin.Visible = False
                 nudMargin.Value = 0
         End Select
-
-        nudMargin.Value = 5
 
         RptLoad()
     End Sub
@@ -62,6 +61,7 @@ Public Class PM_prtVoucherPO
         ofrm.ShowDialog()
         ' Reloads so signers changed in the dialog appear.
         cmbSigner.ReLoad()
+        ofrm.Dispose()
         ofrm = Nothing
     End Sub
     Private Sub ClickPrint(sender As Object, e As EventArgs) Handles JS_PrintBar1.ClickPrint
