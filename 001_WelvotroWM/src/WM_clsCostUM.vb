@@ -64,7 +64,7 @@ Public Class WM_clsCostUM
         ' never reach ListData.
         If ListBind.Count <= 0 Then Return ListData.NewRow
 
-        Dim Row As DataRow = ListData.Rows(ListBind.Position)
+        Dim Row As DataRow = CType(ListBind.Current, DataRowView).Row
         ' AcceptChanges drops the deleted or detached row and also marks every other pending
         ' change in ListData as Unchanged. The lookup then repeats.
         If Row.RowState = DataRowState.Deleted OrElse Row.RowState = DataRowState.Detached Then

@@ -155,7 +155,7 @@ Public Class WM_clsNormCost
 	''' </summary>
 	Function ListPosition() As DataRow
 		If ListBind.Position < 0 Then Return ListData.NewRow
-		Dim dr As DataRow = ListData.Rows(ListBind.Position)
+		Dim dr As DataRow = CType(ListBind.Current, DataRowView).Row
 		If dr.RowState = DataRowState.Deleted OrElse dr.RowState = DataRowState.Detached Then
 			ListData.AcceptChanges()
 			dr = ListPosition()

@@ -81,18 +81,14 @@ Public Class AP_clsContent
         End With
     End Function
 
-    ''' <summary>
-    ''' Position indexes ListData.Rows directly, so this holds only while ListBind has no sort or
-    ''' filter.
-    ''' </summary>
     Public Function ListPosition() As DataRow
         If ListBind.Position < 0 Then
             ListPosition = ListData.NewRow
             JS_FixNull(ListPosition)
         Else
-            ListPosition = ListData.Rows(ListBind.Position)
+            ListPosition = CType(ListBind.Current, DataRowView).Row
             If ListPosition.RowState = DataRowState.Deleted OrElse ListPosition.RowState = DataRowState.Detached Then
-                ' Drops deleted rows so the same index reaches a live row. The recursive call
+                ' Drops deleted rows so the current row is a live one. The recursive call
                 ' repeats until it does or Position falls below zero.
                 ListData.AcceptChanges()
                 ListPosition = ListPosition()

@@ -65,7 +65,7 @@ Public Class AP_clsTask
         If TaskBind.Position < 0 Then
             Return TaskData.NewRow
         Else
-            Return TaskData.Rows(TaskBind.Position)
+            Return CType(TaskBind.Current, DataRowView).Row
         End If
     End Function
     Public Function TaskTree(iRowID As Integer, pRowID As Integer) As Boolean

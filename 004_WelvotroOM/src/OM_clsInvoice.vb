@@ -145,10 +145,10 @@ Public Class OM_clsInvoice
             r = ListData.NewRow()
             Call JS_FixNull(r)
         Else
-            r = ListData.Rows(ListBind.Position)
+            r = DirectCast(ListBind.Current, DataRowView).Row
             If r.RowState = DataRowState.Deleted OrElse r.RowState = DataRowState.Detached Then
-                ' AcceptChanges drops deleted rows, and the call repeats so it reads the row now
-                ' at the same position.
+                ' AcceptChanges drops deleted rows, and the call repeats so it reads the current
+                ' row again.
                 ListData.AcceptChanges()
                 r = ListPosition()
             End If

@@ -113,7 +113,7 @@ Public Class AD_clsAppList
             dtrPos = ListData.NewRow
             JS_Data.JS_FixNull(dtrPos)
         Else
-            dtrPos = ListData.Rows(ListBind.Position)
+            dtrPos = CType(ListBind.Current, DataRowView).Row
             ' AcceptChanges drops deleted rows from ListData, so the lookup is retried against the
             ' compacted rows.
             If dtrPos.RowState = DataRowState.Deleted OrElse dtrPos.RowState = DataRowState.Detached Then

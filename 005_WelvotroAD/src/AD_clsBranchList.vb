@@ -157,7 +157,7 @@ Public Class AD_clsBranchList
         If ListData.Rows.Count <= 0 Then
             Return ListData.NewRow
         End If
-        Dim objListData As DataRow = ListData.Rows(ListBind.Position)
+        Dim objListData As DataRow = CType(ListBind.Current, DataRowView).Row
         If objListData.RowState = DataRowState.Deleted _
             OrElse objListData.RowState = DataRowState.Detached Then
             ' AcceptChanges drops deleted rows, and the position is then read again.

@@ -168,7 +168,7 @@ Public Class AD_clsMenuUser
             Row = ListData.NewRow
             JS_FixNull(Row)
         Else
-            Row = ListData.Rows(ListBind.Position)
+            Row = CType(ListBind.Current, DataRowView).Row
             ' A deleted or detached row here makes AcceptChanges purge deleted rows, and the
             ' lookup runs again on the shifted rows until it finds a live one.
             If (Row.RowState = DataRowState.Deleted OrElse Row.RowState = DataRowState.Detached) Then

@@ -155,7 +155,7 @@ Public Class PM_clsCompare
             ro = ListData.NewRow
             JS_FixNull(ro)
         Else
-            ro = ListData.Rows(ListBind.Position)
+            ro = CType(ListBind.Current, DataRowView).Row
             If ro.RowState = DataRowState.Deleted OrElse ro.RowState = DataRowState.Detached Then
                 ListData.AcceptChanges()
                 ro = ListPosition()

@@ -177,9 +177,7 @@ Public Class PM_clsInvoice
             dr_Return = ListData.NewRow
             JS_Data.JS_FixNull(dr_Return)
         Else
-            ' Position indexes ListData.Rows directly, so it matches the bound row only while
-            ' ListBind has no sort or filter.
-            dr_Return = ListData.Rows(ListBind.Position)
+            dr_Return = CType(ListBind.Current, DataRowView).Row
             ' AcceptChanges drops deleted rows but also commits pending changes on every row, and
             ' then the lookup runs again on the shifted list.
             If dr_Return.RowState = DataRowState.Deleted OrElse dr_Return.RowState = DataRowState.Detached Then

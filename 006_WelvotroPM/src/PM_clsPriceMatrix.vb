@@ -178,9 +178,7 @@ Public Class PM_clsPriceMatrix
             R = ListData.NewRow
             JS_Data.JS_FixNull(R)
         Else
-            ' The binding position is used directly as an index into ListData.Rows, so the two
-            ' must stay in the same order.
-            R = ListData.Rows(ListBind.Position)
+            R = CType(ListBind.Current, DataRowView).Row
             ' A deleted or detached row can't be read here. AcceptChanges drops deleted rows and
             ' commits every other pending change in ListData, then the lookup is retried.
             If R.RowState = DataRowState.Deleted OrElse R.RowState = DataRowState.Detached Then

@@ -67,7 +67,7 @@ Public Class DM_clsCredit
             DataRow = ListData.NewRow()
             JS_FixNull(DataRow)
         Else
-            DataRow = ListData.Rows(ListBind.Position)
+            DataRow = CType(ListBind.Current, DataRowView).Row
             If DataRow.RowState = DataRowState.Deleted OrElse DataRow.RowState = DataRowState.Detached Then
                 ' AcceptChanges removes deleted rows before the retry. It also marks every
                 ' other pending edit in ListData as unchanged.

@@ -102,7 +102,7 @@ Public Class DM_clsDebtInter
             DataRow = ListData.NewRow()
             JS_FixNull(DataRow)
         Else
-            DataRow = ListData.Rows(ListBind.Position)
+            DataRow = CType(ListBind.Current, DataRowView).Row
             If DataRow.RowState = DataRowState.Deleted OrElse DataRow.RowState = DataRowState.Detached Then
                 ' AcceptChanges drops deleted rows before the lookup is retried. It also marks
                 ' every other pending row as unchanged.

@@ -105,7 +105,7 @@ Public Class DM_clsDebtList
             Return objRow
         End If
 
-        objRow = ListData.Rows(ListBind.Position)
+        objRow = CType(ListBind.Current, DataRowView).Row
         ' A current row that is deleted makes AcceptChanges drop it from the table, and the lookup
         ' repeats on the new position. AcceptChanges also marks every other pending change in
         ' ListData as accepted.

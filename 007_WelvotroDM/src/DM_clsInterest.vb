@@ -42,7 +42,7 @@ Public Class DM_clsInterest
         ' With no current position, a new detached row is returned; it is never added to ListData,
         ' so values set on it are not kept.
         If ListBind.Position < 0 Then Return ListData.NewRow()
-        Dim drCR As DataRow = ListData.Rows(ListBind.Position)
+        Dim drCR As DataRow = CType(ListBind.Current, DataRowView).Row
         ' A deleted or detached row cannot be read. AcceptChanges drops deleted rows from
         ' ListData, then the position is looked up again.
         If drCR.RowState = DataRowState.Deleted OrElse drCR.RowState = DataRowState.Detached Then

@@ -160,7 +160,7 @@ Public Class HA_clsPayment
     ''' </summary>
     Public Function ListPosition() As DataRow
         If ListBind.Count > 0 Then
-            Dim drc As DataRow = ListData.Rows(ListBind.Position)
+            Dim drc As DataRow = CType(ListBind.Current, DataRowView).Row
             ' A deleted or detached row at the position is cleared out by AcceptChanges, then the
             ' lookup is retried on the row now there.
             If drc.RowState = DataRowState.Deleted OrElse drc.RowState = DataRowState.Detached Then

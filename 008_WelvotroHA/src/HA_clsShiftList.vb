@@ -109,9 +109,7 @@ Public Class HA_clsShiftList
         ' On an empty list this returns a new row that is not added to ListData.
         If ListBind.Count <= 0 Then Return ListData.NewRow
 
-        ' Position indexes ListData.Rows directly, so this only matches while ListBind is neither
-        ' sorted nor filtered.
-        Dim DrNow As DataRow = ListData.Rows(ListBind.Position)
+        Dim DrNow As DataRow = CType(ListBind.Current, DataRowView).Row
 
         If DrNow.RowState = DataRowState.Deleted OrElse
             DrNow.RowState = DataRowState.Detached Then

@@ -60,7 +60,7 @@ Public Class SC_clsItem
 
     Public Function ListPosition() As DataRow
         If ListBind.Count > 0 Then
-            Return ListData.Rows(ListBind.Position)
+            Return CType(ListBind.Current, DataRowView).Row
         Else
             ' NewRow is not added to ListData.
             Return ListData.NewRow

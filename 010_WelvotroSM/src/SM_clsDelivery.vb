@@ -416,7 +416,7 @@ Public Class SM_clsDelivery
             dr = ListData.NewRow
             JS_Data.JS_FixNull(dr)
         Else
-            dr = ListData.Rows(ListBind.Position)
+            dr = CType(ListBind.Current, DataRowView).Row
             If dr.RowState = DataRowState.Deleted OrElse dr.RowState = DataRowState.Detached Then
                 ListData.AcceptChanges()
                 dr = ListPosition()

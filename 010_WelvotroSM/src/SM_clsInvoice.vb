@@ -182,7 +182,7 @@ Public Class SM_clsInvoice
             dr = ListData.NewRow
             JS_Data.JS_FixNull(dr)
         Else
-            dr = ListData.Rows(ListBind.Position)
+            dr = CType(ListBind.Current, DataRowView).Row
             If dr.RowState = DataRowState.Deleted Or dr.RowState = DataRowState.Detached Then
                 ListData.AcceptChanges()
                 dr = ListPosition()

@@ -219,7 +219,7 @@ Public Class SM_clsMaster
             dr = ListData.NewRow
             Call JS_FixNull(dr)
         Else
-            dr = ListData.Rows(ListBind.Position)
+            dr = CType(ListBind.Current, DataRowView).Row
             ' AcceptChanges removes deleted rows, so calling again resolves the same position
             ' against the remaining live rows.
             If dr.RowState = DataRowState.Deleted OrElse dr.RowState = DataRowState.Detached Then

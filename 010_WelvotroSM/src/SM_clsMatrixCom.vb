@@ -152,7 +152,7 @@ Public Class SM_clsMatrixCom
         If ListBind.Position < 0 Then
             Dim dr1 = ListData.NewRow() : JS_FixNull(dr1) : Return dr1
         End If
-        Dim dr = ListData.Rows(ListBind.Position)
+        Dim dr = CType(ListBind.Current, DataRowView).Row
         ' A row at the position that is deleted or detached is cleared by AcceptChanges, and the
         ' lookup is then repeated on the row that takes its place.
         If dr.RowState = DataRowState.Deleted OrElse dr.RowState = DataRowState.Detached Then

@@ -146,7 +146,7 @@ Public Class SM_clsPriceMatrix
             row = ListData.NewRow()
             JS_Data.JS_FixNull(row)
         Else
-            row = ListData.Rows(ListBind.Position)
+            row = CType(ListBind.Current, DataRowView).Row
             ' A deleted or detached row at the position cannot be read. Accepting changes removes
             ' deleted rows, and the lookup is then repeated on the updated table.
             If row.RowState = DataRowState.Deleted OrElse row.RowState = DataRowState.Detached Then

@@ -135,7 +135,7 @@ Public Class SM_clsPriceRange
             dr = ListData.NewRow
             JS_Data.JS_FixNull(dr)
         Else
-            dr = ListData.Rows(ListBind.Position)
+            dr = CType(ListBind.Current, DataRowView).Row
             ' AcceptChanges removes deleted rows from ListData, so the recursive call reads
             ' whichever row now sits at the position.
             If dr.RowState = DataRowState.Deleted OrElse dr.RowState = DataRowState.Detached Then

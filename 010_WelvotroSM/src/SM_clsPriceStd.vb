@@ -137,7 +137,7 @@ Public Class SM_clsPriceStd
         End If
 
         'normal
-        Dim dtrListPosition = ListData.Rows(ListBind.Position)
+        Dim dtrListPosition = CType(ListBind.Current, DataRowView).Row
 
 
         ' AcceptChanges commits every pending change in the table, not just this row, and drops

@@ -249,7 +249,7 @@ Public Class SM_clsQuote
             oRow = ListData.NewRow
             JS_Data.JS_FixNull(oRow)
         Else
-            oRow = ListData.Rows(ListBind.Position)
+            oRow = CType(ListBind.Current, DataRowView).Row
             If oRow.RowState = DataRowState.Deleted OrElse oRow.RowState = DataRowState.Detached Then
                 ListData.AcceptChanges()
                 oRow = ListPosition()

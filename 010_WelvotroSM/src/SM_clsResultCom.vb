@@ -46,9 +46,7 @@ Public Class SM_clsResultCom
         ListQuery(where, True)
     End Sub
     Sub ListSet(_FieldName As String, _Value As Object)
-        ' The binding position is used directly as the row index in ListData. This assumes the
-        ' list is neither sorted nor filtered and that a row is current.
-        Dim rData As DataRow = ListData.Rows(ListBind.Position)
+        Dim rData As DataRow = CType(ListBind.Current, DataRowView).Row
         rData(_FieldName) = _Value
         ListRead()
     End Sub
@@ -154,7 +152,7 @@ Public Class SM_clsResultCom
             rData = ListData.NewRow
             JS_FixNull(rData)
         Else
-            rData = ListData.Rows(ListBind.Position)
+            rData = CType(ListBind.Current, DataRowView).Row
             ' A deleted row at the current position is cleared by AcceptChanges before looking
             ' again, so the recursion stops after one more pass. AcceptChanges commits every
             ' pending change in ListData, not just this row.

@@ -123,7 +123,7 @@ Public Class EV_clsInvList
     Public Function ListPosition() As DataRow
         ' An empty list yields a new detached row that is not in the table.
         If ListBind.Count <= 0 Then Return ListData.NewRow
-        Dim vRow = ListData.Rows(ListBind.Position)
+        Dim vRow = CType(ListBind.Current, DataRowView).Row
         ' AcceptChanges drops deleted rows, and the recursion then reads the position again.
         If ((vRow.RowState = DataRowState.Deleted) OrElse (vRow.RowState = DataRowState.Detached)) Then
             ListData.AcceptChanges()

@@ -138,7 +138,7 @@ Public Class EV_clsLoginList
         If ListBind.Position < 0 Then
             Return ListData.NewRow
         End If
-        Dim row As DataRow = ListData.Rows(ListBind.Position)
+        Dim row As DataRow = CType(ListBind.Current, DataRowView).Row
         If row.RowState = DataRowState.Deleted OrElse row.RowState = DataRowState.Detached Then
             ' AcceptChanges drops deleted rows, so the same position is looked up again and lands
             ' on a live row.

@@ -138,7 +138,7 @@ Public Class MZ_clsInputUnit
     End Sub
     Function ListPosition() As DataRow
         If ListBind.Count > 0 Then
-            Dim _Row As DataRow = ListData.Rows(ListBind.Position)
+            Dim _Row As DataRow = CType(ListBind.Current, DataRowView).Row
             If _Row.RowState = DataRowState.Deleted OrElse
                 _Row.RowState = DataRowState.Detached Then
                 ' AcceptChanges commits every pending change in ListData, not only the stale row,

@@ -166,9 +166,7 @@ Public Class MZ_clsUnfinishedF
             JS_FixNull(dr)
             Return dr
         End If
-        ' Position indexes ListData.Rows directly, so the bound view must keep the table's row
-        ' order.
-        Dim drTemp As DataRow = ListData.Rows(ListBind.Position)
+        Dim drTemp As DataRow = CType(ListBind.Current, DataRowView).Row
         If drTemp.RowState = DataRowState.Deleted OrElse drTemp.RowState = DataRowState.Detached Then
             ' AcceptChanges drops deleted rows, so the retry lands on a live row or on the
             ' empty-list case.

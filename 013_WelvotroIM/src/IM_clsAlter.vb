@@ -245,7 +245,7 @@ Public Class IM_clsAlter
             nRow = ListData.NewRow
             JS_FixNull(nRow)
         Else
-            nRow = ListData.Rows(ListBind.Position)
+            nRow = CType(ListBind.Current, DataRowView).Row
             ' AcceptChanges drops rows marked Deleted from the table, and the call then repeats so
             ' the position is read again against the remaining rows.
             If nRow.RowState = DataRowState.Deleted OrElse nRow.RowState = DataRowState.Detached Then

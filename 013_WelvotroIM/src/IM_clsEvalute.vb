@@ -210,9 +210,7 @@ Public Class IM_clsEvalute
             drvList = ListData.NewRow
             JS_FixNull(drvList)
         Else
-            ' Position is used as an index into ListData.Rows, so the binding must keep table
-            ' order with no sort or filter.
-            drvList = ListData.Rows(ListBind.Position)
+            drvList = CType(ListBind.Current, DataRowView).Row
             ' AcceptChanges drops deleted rows from the table, and the lookup then runs again on
             ' the shortened table.
             If drvList.RowState = DataRowState.Deleted OrElse drvList.RowState = DataRowState.Detached Then

@@ -217,7 +217,7 @@ Public Class IM_clsInside
             row = ListData.NewRow
             JS_Data.JS_FixNull(row)
         Else
-            row = ListData.Rows(ListBind.Position)
+            row = CType(ListBind.Current, DataRowView).Row
             ' AcceptChanges drops rows marked deleted, so the recursive call reads the row that
             ' now sits at the same binding position.
             If row.RowState = DataRowState.Deleted OrElse row.RowState = DataRowState.Detached Then

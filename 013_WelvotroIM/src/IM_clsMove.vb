@@ -283,7 +283,7 @@ Public Class IM_clsMove
             dr = ListData.NewRow()
             JS_FixNull(dr)
         Else
-            dr = ListData.Rows(ListBind.Position)
+            dr = CType(ListBind.Current, DataRowView).Row
             ' AcceptChanges removes rows marked Deleted from ListData, so the recursive call reads
             ' whatever row now sits at the binding position. A detached row is not in Rows, so
             ' only Deleted rows actually trigger this branch.

@@ -198,7 +198,7 @@ Public Class IM_clsRecord
             drRet = ListData.NewRow
             JS_FixNull(drRet)
         Else
-            drRet = ListData.Rows(ListBind.Position)
+            drRet = CType(ListBind.Current, DataRowView).Row
             ' AcceptChanges drops deleted rows and commits every pending change in ListData; the
             ' recursive call then reads whatever row now sits at the position.
             If drRet.RowState = DataRowState.Deleted OrElse drRet.RowState = DataRowState.Detached Then

@@ -363,9 +363,7 @@ Public Class IM_clsRequire
 			dr = ListData.NewRow()
 			Libs.JS_FixNull(dr)
 		Else
-			' Indexes ListData.Rows by the binding position, which assumes the binding shows rows
-			' in table order.
-			dr = ListData.Rows(ListBind.Position)
+			dr = CType(ListBind.Current, DataRowView).Row
 			' AcceptChanges drops deleted rows, then the lookup retries at the same position.
 			If dr.RowState = DataRowState.Deleted OrElse dr.RowState = DataRowState.Detached Then
 				ListData.AcceptChanges()

@@ -134,7 +134,7 @@ Public Class IM_clsSafetyStock
             drRtn = ListData.NewRow
             JS_FixNull(drRtn)
         Else
-            drRtn = ListData.Rows(ListBind.Position)
+            drRtn = CType(ListBind.Current, DataRowView).Row
             ' A deleted row can't be read. AcceptChanges drops it, and the call repeats until the
             ' position holds a live row or is negative.
             If (drRtn.RowState = DataRowState.Deleted OrElse drRtn.RowState = DataRowState.Detached) Then

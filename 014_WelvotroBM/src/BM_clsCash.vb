@@ -159,9 +159,7 @@ Public Class BM_clsCash
     Public Function ListPosition() As DataRow
         ' An empty list returns a detached blank row that is not in ListData.
         If ListBind.Count <= 0 Then Return ListData.NewRow()
-        ' Rows are indexed by binding position, so the binding source must not be sorted or
-        ' filtered.
-        Dim _Rtn As DataRow = ListData.Rows(ListBind.Position)
+        Dim _Rtn As DataRow = CType(ListBind.Current, DataRowView).Row
 
         If _Rtn.RowState = DataRowState.Deleted OrElse _Rtn.RowState = DataRowState.Detached Then
             ' AcceptChanges drops deleted rows, then the lookup is repeated on the updated table.

@@ -55,7 +55,7 @@ Public Class BM_clsCost
         ' With no current position this returns a detached blank row that is not in ListData, so
         ' callers reading MRowID get a default value and changes to it never reach the table.
         If ListBind.Position < 0 Then Return ListData.NewRow
-        Dim Current As DataRow = ListData.Rows(ListBind.Position)
+        Dim Current As DataRow = CType(ListBind.Current, DataRowView).Row
         ' A deleted or detached row cannot be read. AcceptChanges drops deleted rows, then the
         ' call repeats so the position is read again against the shrunk table.
         If Current.RowState = DataRowState.Deleted OrElse Current.RowState = DataRowState.Detached Then

@@ -158,7 +158,7 @@ Public Class BM_clsPurchase
     End If
     ' A deleted or detached row at the current position is purged with AcceptChanges and the
     ' lookup repeats until it lands on a live row.
-    Dim r As DataRow = ListData.Rows(ListBind.Position)
+    Dim r As DataRow = CType(ListBind.Current, DataRowView).Row
     If r.RowState = DataRowState.Deleted OrElse r.RowState = DataRowState.Detached Then
       ListData.AcceptChanges()
       r = ListPosition()

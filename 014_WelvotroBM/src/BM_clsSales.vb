@@ -183,9 +183,7 @@ Public Class BM_clsSales
             ' callers read columns without a null check. It is never added to ListData.
             Return ListData.NewRow
         Else
-            ' ListBind.Position is used as an index into ListData.Rows. This holds only while the
-            ' binding has no sort or filter, so view order matches table order.
-            Dim Li As DataRow = ListData.Rows(ListBind.Position)
+            Dim Li As DataRow = CType(ListBind.Current, DataRowView).Row
             If Li.RowState = DataRowState.Deleted OrElse Li.RowState = DataRowState.Detached Then
                 '依據DataRowState，取得目前所在行
                 '一旦DataRowState設定為ReadOnly/Detached，就無法再使用ListBind.Update、Li.EndEdit

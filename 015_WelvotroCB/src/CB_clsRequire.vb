@@ -253,7 +253,7 @@ Public Class CB_clsRequire
     ''' </summary>
     Public Function ListPosition() As DataRow
         If ListBind.Position < 0 Then Return ListData.NewRow
-        Dim r As DataRow = ListData.Rows(ListBind.Position)
+        Dim r As DataRow = CType(ListBind.Current, DataRowView).Row
         ' A deleted or detached row cannot be read. AcceptChanges drops deleted rows and commits
         ' every pending change in ListData, not just this row, and then the lookup is retried.
         If (r.RowState = DataRowState.Deleted Or r.RowState = DataRowState.Detached) Then

@@ -226,7 +226,7 @@ Public Class CB_clsVoucher
         If ListBind.Position < 0 Then
             Return ListData.NewRow()
         Else
-            Dim tRow As DataRow = ListData.Rows(ListBind.Position)
+            Dim tRow As DataRow = CType(ListBind.Current, DataRowView).Row
             If tRow.RowState = DataRowState.Deleted OrElse tRow.RowState = DataRowState.Detached Then
                 ' AcceptChanges removes deleted rows, then the lookup is retried. It also marks
                 ' every other added or modified row in ListData as Unchanged.

@@ -147,7 +147,7 @@ Public Class CL_clsAccountList
         ' On an empty list this returns a new row that is never added, so its fields hold only
         ' column defaults.
         If ListData.Rows.Count <= 0 Then Return ListData.NewRow
-        Dim dr As DataRow = ListData.Rows(ListBind.Position)
+        Dim dr As DataRow = CType(ListBind.Current, DataRowView).Row
         ' AcceptChanges drops deleted rows before the retry, but it also commits every pending
         ' change in the table.
         If dr.RowState = DataRowState.Deleted OrElse dr.RowState = DataRowState.Detached Then

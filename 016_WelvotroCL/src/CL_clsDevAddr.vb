@@ -95,7 +95,7 @@ Public Class CL_clsDevAddr
             row = ListData.NewRow
             JS_FixNull(row)
         Else
-            row = ListData.Rows(ListBind.Position)
+            row = CType(ListBind.Current, DataRowView).Row
             ' Deleted rows are dropped with AcceptChanges before the row at the position is read
             ' again.
             If row.RowState = DataRowState.Deleted OrElse row.RowState = DataRowState.Detached Then

@@ -143,7 +143,7 @@ Public Class CL_clsDistrictList
     ''' </summary>
     Public Function ListPosition() As DataRow
         If ListData.Rows.Count <= 0 Then Return ListData.NewRow
-        Dim rPosition As DataRow = ListData.Rows(ListBind.Position)
+        Dim rPosition As DataRow = CType(ListBind.Current, DataRowView).Row
         With rPosition
             ' AcceptChanges commits all pending changes in the table and removes deleted rows
             ' before the lookup repeats.

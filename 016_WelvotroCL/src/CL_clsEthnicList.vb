@@ -117,7 +117,7 @@ Public Class CL_clsEthnicList
     Public Function ListPosition() As DataRow
         ' With no rows, this returns a row that is never added to the table.
         If ListData.Rows.Count <= 0 Then Return ListData.NewRow
-        Dim Data As DataRow = ListData.Rows(ListBind.Position)
+        Dim Data As DataRow = CType(ListBind.Current, DataRowView).Row
         ' AcceptChanges drops deleted rows, and the lookup then repeats on the rows that remain.
         If (Data.RowState = DataRowState.Deleted) OrElse (Data.RowState = DataRowState.Detached) Then
             ListData.AcceptChanges()

@@ -144,7 +144,7 @@ Public Class CL_clsForgList
     ''' </summary>
     Public Function ListPosition() As DataRow
         If ListData.Rows.Count <= 0 Then Return ListData.NewRow
-        Dim rPosition As DataRow = ListData.Rows(ListBind.Position)
+        Dim rPosition As DataRow = CType(ListBind.Current, DataRowView).Row
         With rPosition
             ' AcceptChanges commits every pending change in ListData, not just this row, and
             ' removes deleted rows.

@@ -158,7 +158,7 @@ Public Class CL_clsItemAbc
         ' Position is -1 when nothing is bound, which returns a new detached row instead of
         ' indexing Rows.
         If ListBind.Position < 0 Then Return ListData.NewRow
-        Dim rPosition As DataRow = ListData.Rows(ListBind.Position)
+        Dim rPosition As DataRow = CType(ListBind.Current, DataRowView).Row
         With rPosition
             If .RowState = DataRowState.Deleted OrElse .RowState = DataRowState.Detached Then
                 ' AcceptChanges commits every pending change in ListData before the lookup

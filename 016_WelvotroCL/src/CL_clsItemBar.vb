@@ -123,7 +123,7 @@ Public Class CL_clsItemBar
             JS_Data.JS_FixNull(dr)
             Return dr
         Else
-            Dim dr As DataRow = ListData.Rows(ListBind.Position)
+            Dim dr As DataRow = CType(ListBind.Current, DataRowView).Row
             If dr.RowState = DataRowState.Deleted OrElse dr.RowState = DataRowState.Detached Then
                 ListData.AcceptChanges()
                 Return ListPosition()

@@ -253,9 +253,7 @@ Public Class CL_clsItemGrp
         If ListBind.Position < 0 Then
             Return ListData.NewRow
         Else
-            ' Reads ListData.Rows by the binding position, which matches the row only while the
-            ' view is unsorted and unfiltered.
-            Dim TempRow As DataRow = ListData.Rows(ListBind.Position)
+            Dim TempRow As DataRow = CType(ListBind.Current, DataRowView).Row
             ' AcceptChanges commits pending changes on every row and drops deleted ones, so the
             ' table indexes line up with the binding again before the lookup is retried.
             If TempRow.RowState = DataRowState.Deleted OrElse TempRow.RowState = DataRowState.Detached Then

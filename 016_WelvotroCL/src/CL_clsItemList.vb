@@ -430,7 +430,7 @@ Public Class CL_clsItemList
             Row = ListData.NewRow
             JS_FixNull(Row)
         Else
-            Row = ListData.Rows(ListBind.Position)
+            Row = CType(ListBind.Current, DataRowView).Row
             If Row.RowState = DataRowState.Deleted OrElse Row.RowState = DataRowState.Detached Then
                 ListData.AcceptChanges()
                 Row = ListPosition()

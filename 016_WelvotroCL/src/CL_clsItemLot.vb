@@ -152,7 +152,7 @@ Public Class CL_clsItemLot
             ' Callers then read its default values.
             Return ListData.NewRow()
         End If
-        Dim _Rows As DataRow = ListData.Rows(ListBind.Position)
+        Dim _Rows As DataRow = CType(ListBind.Current, DataRowView).Row
         ' 已删除的就刷新
         If _Rows.RowState = DataRowState.Deleted OrElse _Rows.RowState = DataRowState.Detached Then
             ' AcceptChanges commits every pending change in the table, not just the removal of
@@ -458,7 +458,7 @@ Public Class CL_clsCostList
         If ListData.Rows.Count <= 0 Then
             Return ListData.NewRow()
         End If
-        Dim _Rows As DataRow = ListData.Rows(ListBind.Position)
+        Dim _Rows As DataRow = CType(ListBind.Current, DataRowView).Row
 
         ' 已删除的就刷新
         If _Rows.RowState = DataRowState.Deleted OrElse _Rows.RowState = DataRowState.Detached Then

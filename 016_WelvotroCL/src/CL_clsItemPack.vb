@@ -179,7 +179,7 @@ Public Class CL_clsItemPack
     ''' </summary>
     Function ListPosition() As DataRow
         If ListData.Rows.Count > 0 Then
-            Dim Row As DataRow = ListData.Rows(ListBind.Position)
+            Dim Row As DataRow = CType(ListBind.Current, DataRowView).Row
             ' AcceptChanges drops rows marked deleted. The lookup then repeats at the same
             ' position until it reaches a row that is still live.
             If Row.RowState = DataRowState.Deleted OrElse Row.RowState = DataRowState.Detached Then

@@ -249,9 +249,7 @@ Public Class CL_clsItemPlan
         If ListBind.Position < 0 Then
             Return ListData.NewRow
         End If
-        ' Position is used as an index into ListData.Rows, so it points at the bound row only
-        ' while the view is in table order.
-        Dim drTemp As DataRow = ListData.Rows(ListBind.Position)
+        Dim drTemp As DataRow = CType(ListBind.Current, DataRowView).Row
         If drTemp.RowState = DataRowState.Deleted OrElse drTemp.RowState = DataRowState.Detached Then
             ' AcceptChanges drops deleted rows, and the lookup is then repeated at the same
             ' position.

@@ -31,7 +31,7 @@ Public Class CL_clsItemPro
             iRow = ListData.NewRow
             JS_FixNull(iRow)
         Else
-            iRow = ListData.Rows(ListBind.Position)
+            iRow = CType(ListBind.Current, DataRowView).Row
             '删除行时退出一次，防止绑定源定位索引更新会出错
             If iRow.RowState = DataRowState.Deleted OrElse iRow.RowState = DataRowState.Detached Then
                 ListData.AcceptChanges()

@@ -186,7 +186,7 @@ Public Class CL_clsItemSeries
             ' written to it are not kept, and reads return column defaults.
             Return ListData.NewRow
         Else
-            Dim iRow As DataRow = ListData.Rows(ListBind.Position)
+            Dim iRow As DataRow = CType(ListBind.Current, DataRowView).Row
             '删除行时退出一次，防止绑定源定位索引更新会出错
             If iRow.RowState = DataRowState.Deleted OrElse iRow.RowState = DataRowState.Detached Then
                 ListData.AcceptChanges()

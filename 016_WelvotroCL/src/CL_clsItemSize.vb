@@ -167,7 +167,7 @@ Public Class CL_clsItemSize
         ' Position is -1 when nothing is bound or the list is empty. In that case a new row that
         ' is not attached to the table is returned.
         If ListBind.Position >= 0 Then
-            Dim Row As DataRow = ListData.Rows(ListBind.Position)
+            Dim Row As DataRow = CType(ListBind.Current, DataRowView).Row
             ' AcceptChanges removes rows marked deleted. The lookup then repeats at the same
             ' position.
             If Row.RowState = DataRowState.Deleted OrElse Row.RowState = DataRowState.Detached Then

@@ -132,7 +132,7 @@ Public Class CL_clsItemUM
         ' An empty table yields a new row that is not in the table. Rows that are deleted or
         ' detached trigger AcceptChanges and a repeat of the lookup.
         If ListData.Rows.Count > 0 Then
-            Dim Row As DataRow = ListData.Rows(ListBind.Position)
+            Dim Row As DataRow = CType(ListBind.Current, DataRowView).Row
             If Row.RowState = DataRowState.Deleted OrElse Row.RowState = DataRowState.Detached Then
                 ListData.AcceptChanges()
                 Row = ListPosition()

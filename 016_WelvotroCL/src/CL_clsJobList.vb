@@ -208,7 +208,7 @@ Public Class CL_clsJobList
         If ListData.Rows.Count <= 0 Then
             Return ListData.NewRow
         Else
-            Dim CR = ListData.Rows(ListBind.Position)
+            Dim CR = CType(ListBind.Current, DataRowView).Row
             If CR.RowState = DataRowState.Deleted OrElse CR.RowState = DataRowState.Detached Then
                 ListData.AcceptChanges()
                 CR = ListPosition()

@@ -151,9 +151,7 @@ Public Class CL_clsLocalList
         ' defaults.
         If ListBind.Position < 0 Then Return ListData.NewRow()
         Dim _DR As DataRow
-        ' The binding position is used as a table row index, so the binding must show rows
-        ' unsorted and unfiltered.
-        _DR = ListData.Rows(ListBind.Position)
+        _DR = CType(ListBind.Current, DataRowView).Row
         If _DR.RowState = DataRowState.Deleted OrElse _DR.RowState = DataRowState.Detached Then
             ' AcceptChanges drops rows marked Deleted, so the same position is read again from the
             ' shortened table.

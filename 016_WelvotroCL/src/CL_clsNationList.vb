@@ -122,9 +122,7 @@ Public Class CL_clsNationList
         ' defaults.
         If ListData.Rows.Count <= 0 Then Return ListData.NewRow()
         Dim _DR As DataRow
-        ' The binding position serves as a table row index, so rows must be shown unsorted and
-        ' unfiltered.
-        _DR = ListData.Rows(ListBind.Position)
+        _DR = CType(ListBind.Current, DataRowView).Row
         If _DR.RowState = DataRowState.Deleted OrElse _DR.RowState = DataRowState.Detached Then
             ListData.AcceptChanges()
             _DR = ListPosition()

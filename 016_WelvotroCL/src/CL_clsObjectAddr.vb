@@ -117,7 +117,7 @@ Public Class CL_clsObjectAddr
         If ListData.Rows.Count <= 0 Then '-- 無資料，則新增一空白列
             Return ListData.NewRow
         Else
-            Dim DrTmp As DataRow = ListData.Rows(ListBind.Position)
+            Dim DrTmp As DataRow = CType(ListBind.Current, DataRowView).Row
             If DrTmp.RowState = DataRowState.Deleted OrElse DrTmp.RowState = DataRowState.Detached Then
                 ' AcceptChanges commits every pending change in the table and drops deleted
                 ' rows. The call below then reads the row now at Position, or a blank row if

@@ -112,7 +112,7 @@ Public Class CL_clsObjectBank
         ' An empty table yields a row not added to the table, holding only column defaults.
         If ListData.Rows.Count <= 0 Then Return ListData.NewRow()
         Dim _DR As DataRow
-        _DR = ListData.Rows(ListBind.Position)
+        _DR = CType(ListBind.Current, DataRowView).Row
         If _DR.RowState = DataRowState.Deleted OrElse _DR.RowState = DataRowState.Detached Then
             ListData.AcceptChanges()
             _DR = ListPosition()

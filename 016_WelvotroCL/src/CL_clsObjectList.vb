@@ -109,7 +109,7 @@ Public Class CL_clsObjectList
             _row = ListData.NewRow
             JS_FixNull(_row)
         Else
-            _row = ListData.Rows(ListBind.Position)
+            _row = CType(ListBind.Current, DataRowView).Row
             If (_row.RowState = DataRowState.Deleted) OrElse (_row.RowState = DataRowState.Detached) Then
                 ListData.AcceptChanges()
                 _row = ListPosition()

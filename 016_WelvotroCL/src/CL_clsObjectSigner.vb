@@ -106,7 +106,7 @@ Public Class CL_clsObjectSigner
         If ListData.Rows.Count <= 0 Then Return ListData.NewRow()
 
         Dim _ThisRow As DataRow
-        _ThisRow = ListData.Rows(ListBind.Position)
+        _ThisRow = CType(ListBind.Current, DataRowView).Row
         With _ThisRow
             If .RowState = DataRowState.Deleted OrElse .RowState = DataRowState.Detached Then
                 ListData.AcceptChanges()

@@ -128,7 +128,7 @@ Public Class CL_clsPMVer
 	''' </summary>
 	Public Function ListPosition() As DataRow
 		If ListData.Rows.Count > 0 Then
-			Dim _row As DataRow = ListData.Rows(ListBind.Position)
+			Dim _row As DataRow = CType(ListBind.Current, DataRowView).Row
 			If _row.RowState = DataRowState.Deleted OrElse _row.RowState = DataRowState.Detached Then
 				ListData.AcceptChanges()
 				_row = ListPosition()

@@ -141,7 +141,7 @@ Public Class CL_clsPMpack
             curRow = ListData.NewRow
             JS_FixNull(curRow)
         Else
-            curRow = ListData.Rows(ListBind.Position)
+            curRow = CType(ListBind.Current, DataRowView).Row
             If curRow.RowState = DataRowState.Deleted OrElse curRow.RowState = DataRowState.Detached Then
                 ' AcceptChanges drops deleted rows and marks every other pending change as
                 ' unchanged; the lookup then repeats at the same position.

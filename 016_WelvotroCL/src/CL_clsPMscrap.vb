@@ -196,7 +196,7 @@ Public Class CL_clsPMscrap
             dr = ListData.NewRow
             JS_Data.JS_FixNull(dr)
         Else
-            dr = ListData.Rows(ListBind.Position)
+            dr = CType(ListBind.Current, DataRowView).Row
 
             'Kiem tra phong truong hop xoa nhieu tao truong hop dai dai
             If dr.RowState = DataRowState.Deleted OrElse dr.RowState = DataRowState.Detached Then

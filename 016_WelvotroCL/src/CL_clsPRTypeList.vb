@@ -201,7 +201,7 @@ Public Class CL_clsPRTypeList
         If ListData.Rows.Count <= 0 Then
             _Row = ListData.NewRow()
         Else
-            _Row = ListData.Rows(ListBind.Position)
+            _Row = CType(ListBind.Current, DataRowView).Row
             If _Row.RowState = System.Data.DataRowState.Deleted OrElse _Row.RowState = System.Data.DataRowState.Detached Then
                 ListData.AcceptChanges()
                 _Row = ListPosition()

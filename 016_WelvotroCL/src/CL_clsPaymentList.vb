@@ -130,7 +130,7 @@ Public Class CL_clsPaymentList
 	''' </summary>
 	Public Function ListPosition() As DataRow
 		If ListData.Rows.Count > 0 Then
-			Dim _row As DataRow = ListData.Rows(ListBind.Position)
+			Dim _row As DataRow = CType(ListBind.Current, DataRowView).Row
 			If _row.RowState = DataRowState.Deleted OrElse _row.RowState = DataRowState.Detached Then
 				ListData.AcceptChanges()
 				_row = ListPosition()

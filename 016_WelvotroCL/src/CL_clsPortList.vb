@@ -163,7 +163,7 @@ Public Class CL_clsPortList
             row = ListData.NewRow
             JS_FixNull(row)
         Else
-            row = ListData.Rows(ListBind.Position)
+            row = CType(ListBind.Current, DataRowView).Row
             ' AcceptChanges drops deleted rows, and the call then runs again on the rows that
             ' remain.
             If row.RowState = DataRowState.Deleted OrElse row.RowState = DataRowState.Detached Then

@@ -147,7 +147,7 @@ Public Class CL_clsProjectList
         If ListData.Rows.Count <= 0 Then
             Return ListData.NewRow
         Else
-            Dim R As DataRow = ListData.Rows(ListBind.Position)
+            Dim R As DataRow = CType(ListBind.Current, DataRowView).Row
             If R.RowState = DataRowState.Deleted OrElse R.RowState = DataRowState.Detached Then
                 ListData.AcceptChanges()
                 Return ListPosition()

@@ -181,7 +181,7 @@ Public Class CL_clsProvinceList
         If ListData.Rows.Count <= 0 Then
             _Row = ListData.NewRow()
         Else
-            _Row = ListData.Rows(ListBind.Position)
+            _Row = CType(ListBind.Current, DataRowView).Row
             ' AcceptChanges removes rows marked deleted, so the position is re-read against
             ' the remaining rows. The recursion stops at a live row, or returns a new row once
             ' the table is empty.

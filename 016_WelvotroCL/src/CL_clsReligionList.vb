@@ -126,9 +126,7 @@ Public Class CL_clsReligionList
         If ListData.Rows.Count <= 0 Then '-- 無資料，則新增一空白列
             Return ListData.NewRow
         Else
-            ' Position indexes ListData.Rows directly, which is valid only while ListBind is
-            ' neither sorted nor filtered.
-            Dim DrTmp As DataRow = ListData.Rows(ListBind.Position)
+            Dim DrTmp As DataRow = CType(ListBind.Current, DataRowView).Row
             If DrTmp.RowState = DataRowState.Deleted OrElse DrTmp.RowState = DataRowState.Detached Then
                 ' AcceptChanges commits all pending changes in the table and removes deleted
                 ' rows. The recursive call then reads the row now at Position.

@@ -171,9 +171,7 @@ Public Class CL_clsSexList
         If ListData.Rows.Count <= 0 Then
             Return ListData.NewRow
         End If
-        ' Position indexes ListData.Rows directly, so it matches the bound row only while the view
-        ' keeps table order.
-        Dim drTemp As DataRow = ListData.Rows(ListBind.Position)
+        Dim drTemp As DataRow = CType(ListBind.Current, DataRowView).Row
         If drTemp.RowState = DataRowState.Deleted OrElse drTemp.RowState = DataRowState.Detached Then
             ' Deleted rows are dropped before the same position is read again.
             ListData.AcceptChanges()

@@ -150,7 +150,7 @@ Public Class CL_clsSignal
         If ListData.Rows.Count <= 0 Then Return ListData.NewRow()
 
         Dim _ThisRow As DataRow
-        _ThisRow = ListData.Rows(ListBind.Position)
+        _ThisRow = CType(ListBind.Current, DataRowView).Row
         With _ThisRow
             If .RowState = DataRowState.Deleted OrElse .RowState = DataRowState.Detached Then
                 ' Drops deleted rows so the position points at a live row again. It also marks

@@ -183,7 +183,7 @@ Public Class CL_clsStoreList
         If ListBind.Position < 0 Then
             Return ListData.NewRow
         End If
-        Dim row = ListData.Rows(ListBind.Position)
+        Dim row = CType(ListBind.Current, DataRowView).Row
         ' AcceptChanges drops deleted rows, so the retry reads a live row or ends at the
         ' no-position case.
         If row.RowState = DataRowState.Deleted OrElse row.RowState = DataRowState.Detached Then

@@ -149,9 +149,7 @@ Public Class CL_clsTruckList
         If ListBind.Position < 0 Then
             Return ListData.NewRow
         End If
-        ' Position indexes ListData.Rows directly, which matches only while the binding has no
-        ' sort or filter.
-        Dim row = ListData.Rows(ListBind.Position)
+        Dim row = CType(ListBind.Current, DataRowView).Row
         If row.RowState = DataRowState.Deleted OrElse row.RowState = DataRowState.Detached Then
             ' AcceptChanges drops deleted rows, so the retry reads a live row or ends at an
             ' empty-table or no-position case.

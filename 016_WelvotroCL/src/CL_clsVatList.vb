@@ -140,7 +140,7 @@ Public Class CL_clsVatList
         ' Nothing.
         If ListData.Rows.Count <= 0 Then Return ListData.NewRow()
 
-        Dim row As DataRow = ListData.Rows(ListBind.Position)
+        Dim row As DataRow = CType(ListBind.Current, DataRowView).Row
         If row.RowState = DataRowState.Deleted Or row.RowState = DataRowState.Detached Then
             ' AcceptChanges drops deleted rows and marks every remaining row Unchanged, then the
             ' lookup repeats at the same position.

@@ -118,7 +118,7 @@ Public Class CL_clsZoneList
         ' An empty table yields a detached new row rather than Nothing.
         If ListData.Rows.Count <= 0 Then Return ListData.NewRow()
 
-        Dim row As DataRow = ListData.Rows(ListBind.Position)
+        Dim row As DataRow = CType(ListBind.Current, DataRowView).Row
         If row.RowState = DataRowState.Deleted Or row.RowState = DataRowState.Detached Then
             ' AcceptChanges commits every pending change in the table, not just the deleted row.
             ListData.AcceptChanges()

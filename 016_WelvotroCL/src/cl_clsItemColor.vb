@@ -195,7 +195,7 @@ Public Class CL_clsItemColor
         If ListBind.Position < 0 Then
             Return ListData.NewRow
         Else
-            Dim _Position As DataRow = ListData.Rows(ListBind.Position)
+            Dim _Position As DataRow = CType(ListBind.Current, DataRowView).Row
             If _Position.RowState = DataRowState.Deleted OrElse _Position.RowState = DataRowState.Detached Then
                 ' AcceptChanges removes the deleted row, then the lookup is retried at the same
                 ' position.

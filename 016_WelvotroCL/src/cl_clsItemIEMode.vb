@@ -193,7 +193,7 @@ Public Class CL_clsItemIEMode
             JS_FixNull(_Result)
             Return _Result
         Else
-            _Result = ListData.Rows(ListBind.Position)
+            _Result = CType(ListBind.Current, DataRowView).Row
             If _Result.RowState = DataRowState.Deleted OrElse _Result.RowState = DataRowState.Detached Then
                 ' AcceptChanges removes the deleted row, then the lookup is retried at the same
                 ' position.

@@ -178,9 +178,7 @@ Public Class CL_clsJobTitle
         If (ListData.Rows.Count <= 0) Then
             Return ListData.NewRow
         End If
-        ' Position indexes the view; it matches the Rows index only while the view is unsorted,
-        ' unfiltered and holds no deleted rows.
-        Dim drW As DataRow = ListData.Rows(ListBind.Position)
+        Dim drW As DataRow = CType(ListBind.Current, DataRowView).Row
         If drW.RowState = DataRowState.Deleted OrElse drW.RowState = DataRowState.Detached Then
             ' AcceptChanges removes deleted rows, so the retry lands on a live row.
             ListData.AcceptChanges()

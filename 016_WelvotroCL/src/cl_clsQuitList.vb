@@ -133,9 +133,7 @@ Public Class CL_clsQuitList
             ' An empty list yields a detached row whose columns are unset.
             Return ListData.NewRow
         End If
-        ' Position indexes the view; it matches Rows only while the view is unsorted, unfiltered
-        ' and holds no deleted rows.
-        Dim drW As DataRow = ListData.Rows(ListBind.Position)
+        Dim drW As DataRow = CType(ListBind.Current, DataRowView).Row
         If drW.RowState = DataRowState.Deleted OrElse drW.RowState = DataRowState.Detached Then
             ' AcceptChanges drops deleted rows so the retry lands on a live row.
             ListData.AcceptChanges()

@@ -154,7 +154,7 @@ Public Class EM_clsMachine
             ListPosition = ListData.NewRow
             JS_FixNull(ListPosition)
         Else
-            ListPosition = ListData.Rows(ListBind.Position)
+            ListPosition = CType(ListBind.Current, DataRowView).Row
             ' A deleted current row is purged by AcceptChanges, then the position is read again.
             If ListPosition.RowState = DataRowState.Deleted OrElse ListPosition.RowState = DataRowState.Detached Then
                 ListData.AcceptChanges()

@@ -208,7 +208,7 @@ Public Class EM_clsMaster
             ListPosition = ListData.NewRow
             JS_FixNull(ListPosition)
         Else
-            ListPosition = ListData.Rows(ListBind.Position)
+            ListPosition = CType(ListBind.Current, DataRowView).Row
             ' A deleted or detached row cannot be read. AcceptChanges drops deleted rows, so the
             ' same position is then read again from the remaining rows.
             If ListPosition.RowState = DataRowState.Deleted Or ListPosition.RowState = DataRowState.Detached Then

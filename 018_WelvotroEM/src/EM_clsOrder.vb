@@ -178,7 +178,7 @@ Public Class EM_clsOrder
             _Row = ListData.NewRow
             JS_FixNull(_Row)
         Else
-            _Row = ListData.Rows(ListBind.Position)
+            _Row = CType(ListBind.Current, DataRowView).Row
             ' A deleted row still holds its index. AcceptChanges drops it so the indexes shift,
             ' and the lookup runs again on the row now at that position.
             If _Row.RowState = DataRowState.Deleted OrElse _Row.RowState = DataRowState.Detached Then

@@ -161,7 +161,7 @@ Public Class EM_clsProdLine
             JS_Data.JS_FixNull(MyRow)
         Else
             ' -- 最少會有一筆資料可以顯示
-            MyRow = ListData.Rows(ListBind.Position)
+            MyRow = CType(ListBind.Current, DataRowView).Row
             ' -- 在異動完成後 Detach 或是 Delete 時
             If MyRow.RowState = DataRowState.Deleted OrElse MyRow.RowState = DataRowState.Detached Then
                 ' AcceptChanges removes deleted rows and shifts the indexes, so the lookup is

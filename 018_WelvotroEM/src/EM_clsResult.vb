@@ -159,7 +159,7 @@ Public Class EM_clsResult
             dr = ListData.NewRow
             JS_FixNull(dr)
         Else
-            dr = ListData.Rows(ListBind.Position)
+            dr = CType(ListBind.Current, DataRowView).Row
             If dr.RowState = DataRowState.Deleted _
                 OrElse dr.RowState = DataRowState.Detached Then
                 ' AcceptChanges drops deleted rows from ListData so the recursive call reads a

@@ -115,7 +115,7 @@ Public Class EM_clsSpot
             dRow = ListData.NewRow
             JS_FixNull(dRow)
         Else
-            dRow = ListData.Rows(ListBind.Position)
+            dRow = CType(ListBind.Current, DataRowView).Row
             ' AcceptChanges drops rows marked deleted, so the retry reads a live row at the same
             ' position.
             If (dRow.RowState = DataRowState.Deleted) OrElse (dRow.RowState = DataRowState.Detached) Then

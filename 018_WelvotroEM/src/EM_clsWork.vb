@@ -191,7 +191,7 @@ Public Class EM_clsWork
             dr = ListData.NewRow
             JS_FixNull(dr)
         Else
-            dr = ListData.Rows(ListBind.Position)
+            dr = CType(ListBind.Current, DataRowView).Row
             If dr.RowState = DataRowState.Deleted OrElse dr.RowState = DataRowState.Detached Then
                 ListData.AcceptChanges()
                 dr = ListPosition()

@@ -188,7 +188,7 @@ Public Class FA_clsAdjust
         If ListBind.Position < 0 Then
             Return ListData.NewRow
         Else
-            Dim dr As DataRow = ListData.Rows(ListBind.Position)
+            Dim dr As DataRow = CType(ListBind.Current, DataRowView).Row
             If dr.RowState = DataRowState.Deleted OrElse dr.RowState = DataRowState.Detached Then
                 ListData.AcceptChanges()
                 dr = ListPosition()

@@ -231,7 +231,7 @@ Public Class FA_clsAssetList
         If ListData.Rows.Count <= 0 Then
             Return ListData.NewRow
         Else
-            dr = ListData.Rows(ListBind.Position)
+            dr = CType(ListBind.Current, DataRowView).Row
 
             If dr.RowState = DataRowState.Deleted OrElse dr.RowState = DataRowState.Detached Then
                 ListData.AcceptChanges()

@@ -161,7 +161,7 @@ Public Class FA_clsAssetMove
             ' With nothing selected, this gives a new detached row that is not in ListData.
             Return ListData.NewRow
         Else
-            dr = ListData.Rows(ListBind.Position)
+            dr = CType(ListBind.Current, DataRowView).Row
 
             If dr.RowState = DataRowState.Deleted OrElse dr.RowState = DataRowState.Detached Then
                 ' AcceptChanges commits every pending change in ListData, not just this row, and

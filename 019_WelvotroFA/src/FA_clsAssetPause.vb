@@ -127,7 +127,7 @@ Public Class FA_clsAssetPause
         If ListBind.Position < 0 Then
             Return ListData.NewRow
         End If
-        Dim dr As DataRow = ListData.Rows(ListBind.Position)
+        Dim dr As DataRow = CType(ListBind.Current, DataRowView).Row
         If (dr.RowState = DataRowState.Deleted OrElse dr.RowState = DataRowState.Detached) Then
             ListData.AcceptChanges()
             dr = ListPosition()

@@ -64,7 +64,7 @@ Public Class FA_clsLiquidation
             Return ListData.NewRow
         Else
             Dim drv As DataRow
-            drv = ListData.Rows(ListBind.Position)
+            drv = CType(ListBind.Current, DataRowView).Row
             If drv.RowState = DataRowState.Deleted OrElse drv.RowState = DataRowState.Detached Then
                 ' AcceptChanges commits every pending change in ListData, not just this row.
                 ' Deleted rows are removed, and the call then retries on the row now at Position.

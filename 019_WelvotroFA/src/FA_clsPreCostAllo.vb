@@ -71,7 +71,7 @@ Public Class FA_clsPreCostAllo
         If ListBind.Position < 0 Then
             Return ListData.NewRow
         End If
-        Dim dr As DataRow = ListData.Rows(ListBind.Position)
+        Dim dr As DataRow = CType(ListBind.Current, DataRowView).Row
         ' AcceptChanges removes deleted rows, and the lookup is repeated on the shifted
         ' position. It also commits every other pending change in ListData.
         If (dr.RowState = DataRowState.Deleted OrElse dr.RowState = DataRowState.Detached) Then

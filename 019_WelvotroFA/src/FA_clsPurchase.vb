@@ -71,7 +71,7 @@ Public Class FA_clsPurchase
         ' With no current position, a detached row is returned that is not in ListData, so values
         ' written to it are not kept.
         If ListBind.Position < 0 Then Return ListData.NewRow
-        Dim Row As DataRow = ListData.Rows(ListBind.Position)
+        Dim Row As DataRow = CType(ListBind.Current, DataRowView).Row
         ' A deleted row throws when its fields are read. AcceptChanges drops it, but it also
         ' commits every pending change in ListData, and then the lookup runs again at the same
         ' position.

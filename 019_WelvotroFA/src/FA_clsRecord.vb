@@ -162,7 +162,7 @@ Public Class FA_clsRecord
         ' With nothing bound, this returns a detached blank row, so callers still get the columns
         ' but anything written to it is never saved.
         If ListBind.Count <= 0 Then Return ListData.NewRow
-        Dim rsT As DataRow = ListData.Rows(ListBind.Position)
+        Dim rsT As DataRow = CType(ListBind.Current, DataRowView).Row
         ' A deleted or detached row at the current position is dropped by AcceptChanges, and the
         ' lookup repeats on the row that takes its place.
         If rsT.RowState = DataRowState.Deleted OrElse rsT.RowState = DataRowState.Detached Then

@@ -104,7 +104,7 @@ Public Class FR_clsFastReportSQL
             ' selected.
             JS_Data.JS_FixNull(dr)
         Else
-            dr = ListData.Rows(ListBind.Position)
+            dr = CType(ListBind.Current, DataRowView).Row
             ' A deleted or detached row at the current position is committed away, then the lookup
             ' retries. It stops at a live row or at an empty list.
             If dr.RowState = DataRowState.Deleted OrElse dr.RowState = DataRowState.Detached Then

@@ -214,7 +214,7 @@ Public Class GA_clsAllocate
         ' to it never reach the list.
         If ListBind.Position < 0 Then Return ListData.NewRow
 
-        Dim Row As DataRow = ListData.Rows(ListBind.Position)
+        Dim Row As DataRow = CType(ListBind.Current, DataRowView).Row
 
         ' AcceptChanges drops deleted rows and marks every other row in ListData Unchanged, so
         ' pending row states are lost; the lookup then repeats at the new position.

@@ -224,7 +224,7 @@ Public Class GA_clsEntry
         ' With no current position, a detached new row is returned. Values written to it do not
         ' reach ListData.
         If ListBind.Position < 0 Then Return ListData.NewRow
-        Dim mrow = ListData.Rows(ListBind.Position)
+        Dim mrow = CType(ListBind.Current, DataRowView).Row
         If mrow.RowState = DataRowState.Deleted OrElse mrow.RowState = DataRowState.Detached Then
             ' Removes rows marked Deleted so the position points at a live row, then looks again.
             ' This also commits every pending change in ListData.

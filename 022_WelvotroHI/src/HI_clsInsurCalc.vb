@@ -153,7 +153,7 @@ Public Class HI_clsInsurCalc
             Return ListData.NewRow
         End If
 
-        Dim dr As DataRow = ListData.Rows(ListBind.Position)
+        Dim dr As DataRow = CType(ListBind.Current, DataRowView).Row
         ' AcceptChanges drops deleted rows, so the position is read again against the remaining
         ' rows.
         If dr.RowState = DataRowState.Deleted OrElse dr.RowState = DataRowState.Detached Then

@@ -142,9 +142,7 @@ Public Class HI_clsPITCalc
         If ListBind.Count <= 0 Then
             Return ListData.NewRow
         End If
-        ' Position indexes ListData.Rows directly, so this holds only while ListBind shows the
-        ' rows in table order, with no sort or filter.
-        Dim _Psns As DataRow = ListData.Rows(ListBind.Position)
+        Dim _Psns As DataRow = CType(ListBind.Current, DataRowView).Row
         ' AcceptChanges removes rows marked deleted, then the lookup is retried on the remaining
         ' rows.
         If (_Psns.RowState = DataRowState.Deleted) OrElse (_Psns.RowState = DataRowState.Detached) Then

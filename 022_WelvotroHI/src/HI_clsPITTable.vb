@@ -163,7 +163,7 @@ Public Class HI_clsPITTable
         ' a Nothing check.
         If ListBind.Count <= 0 Then Return ListData.NewRow
 
-        Dim _Row As DataRow = ListData.Rows(ListBind.Position)
+        Dim _Row As DataRow = CType(ListBind.Current, DataRowView).Row
         If _Row.RowState = DataRowState.Deleted OrElse _Row.RowState = DataRowState.Detached Then
             ' AcceptChanges drops deleted rows, so the retry reads a live row. It also commits
             ' every other pending change in ListData.

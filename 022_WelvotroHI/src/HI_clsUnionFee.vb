@@ -122,7 +122,7 @@ Public Class HI_clsUnionFee
         If ListBind.Count <= 0 Then
             Return ListData.NewRow
         End If
-        Dim R As DataRow = ListData.Rows(ListBind.Position)
+        Dim R As DataRow = CType(ListBind.Current, DataRowView).Row
         If R.RowState = DataRowState.Deleted OrElse R.RowState = DataRowState.Detached Then
             ' AcceptChanges drops deleted rows, then the position is looked up again.
             ListData.AcceptChanges()

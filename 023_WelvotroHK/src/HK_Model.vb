@@ -134,7 +134,7 @@ Public Class HK_clsIndex2
             JS_FixNull(row)
             Return row
         End If
-        Dim row1 = ListData.Rows(ListBind.Position)
+        Dim row1 = CType(ListBind.Current, DataRowView).Row
         ' Rows(index) never returns a Detached row, so this only handles a Deleted one.
         ' AcceptChanges removes it, but it also commits every other pending change in ListData.
         ' The position is then tried again.
@@ -261,7 +261,7 @@ Public Class HK_clsIndex1
             JS_FixNull(row)
             Return row
         End If
-        Dim row1 = ListData.Rows(ListBind.Position)
+        Dim row1 = CType(ListBind.Current, DataRowView).Row
         If row1.RowState = DataRowState.Deleted _
         OrElse row1.RowState = DataRowState.Detached Then
             ListData.AcceptChanges()

@@ -147,7 +147,7 @@ Public Class HK_clsBonus
             row = ListData.NewRow
             JS_FixNull(row)
         Else
-            row = ListData.Rows(ListBind.Position)
+            row = CType(ListBind.Current, DataRowView).Row
             If row.RowState = DataRowState.Deleted OrElse row.RowState = DataRowState.Detached Then
                 ' AcceptChanges drops deleted rows, and the call is repeated on the row that
                 ' now sits at this position.

@@ -120,7 +120,7 @@ Public Class HK_clsClass
             JS_FixNull(aNew)
             Return aNew
         Else
-            Dim aRow As DataRow = ListData.Rows(ListBind.Position)
+            Dim aRow As DataRow = CType(ListBind.Current, DataRowView).Row
             If aRow.RowState = DataRowState.Deleted OrElse aRow.RowState = DataRowState.Detached Then
                 ' AcceptChanges drops deleted rows and commits every other pending change in the
                 ' table. The lookup then repeats at the new position.

@@ -148,7 +148,7 @@ Public Class HK_clsGoal
             rv = ListData.NewRow
             JS_FixNull(rv)
         Else
-            rv = ListData.Rows(ListBind.Position)
+            rv = CType(ListBind.Current, DataRowView).Row
             ' AcceptChanges drops deleted rows, and the lookup is then repeated on the remaining
             ' rows.
             If rv.RowState = DataRowState.Deleted OrElse rv.RowState = DataRowState.Detached Then

@@ -123,9 +123,7 @@ Public Class HK_clsIndex4Val
             JS_FixNull(dr)
             Return dr
         Else
-            ' Position is used as an index into Rows. This matches the bound row only while
-            ' ListBind is unsorted and unfiltered.
-            Dim dr As DataRow = ListData.Rows(ListBind.Position)
+            Dim dr As DataRow = CType(ListBind.Current, DataRowView).Row
             If dr.RowState = DataRowState.Deleted OrElse dr.RowState = DataRowState.Detached Then
                 ' AcceptChanges drops deleted rows, so the retry reads whichever row now sits at
                 ' Position. It also commits every other pending change in ListData.

@@ -251,9 +251,7 @@ Public Class HK_clsIndex4
             Row = ListData.NewRow '新增一行
             JS_FixNull(Row)
         Else
-            ' ListBind.Position is used directly as an index into ListData.Rows, which only
-            ' matches while the binding has no sort or filter applied.
-            Row = ListData.Rows(ListBind.Position)
+            Row = CType(ListBind.Current, DataRowView).Row
             ' A row at the position that is already deleted is purged by AcceptChanges and the
             ' position is read again. AcceptChanges also marks every other pending added or
             ' modified row in ListData as unchanged.
@@ -487,7 +485,7 @@ Public Class HK_clsIndex3
             Row = ListData.NewRow '新增一行
             JS_FixNull(Row)
         Else
-            Row = ListData.Rows(ListBind.Position)
+            Row = CType(ListBind.Current, DataRowView).Row
             ' A row at the position that is already deleted is purged by AcceptChanges and the
             ' position is read again. AcceptChanges also marks every other pending added or
             ' modified row in ListData as unchanged.

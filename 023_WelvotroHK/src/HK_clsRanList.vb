@@ -111,7 +111,7 @@ Public Class HK_clsRanList
             row = ListData.NewRow
             JS_FixNull(row)
         Else
-            row = ListData.Rows(ListBind.Position)
+            row = CType(ListBind.Current, DataRowView).Row
             If row.RowState = DataRowState.Deleted OrElse row.RowState = DataRowState.Detached Then
                 ListData.AcceptChanges()
                 row = ListPosition()

@@ -185,7 +185,7 @@ Public Class HK_clsRating
             dr = ListData.NewRow
             JS_FixNull(dr)
         Else
-            dr = ListData.Rows(ListBind.Position)
+            dr = CType(ListBind.Current, DataRowView).Row
             If dr.RowState = DataRowState.Deleted OrElse dr.RowState = DataRowState.Detached Then
                 ' AcceptChanges removes deleted rows, but it also marks every other pending change
                 ' in the table as accepted.

@@ -150,7 +150,7 @@ Public Class HK_clsResult
             JS_FixNull(aNew)
             Return aNew
         Else
-            Dim aRow As DataRow = ListData.Rows(ListBind.Position)
+            Dim aRow As DataRow = CType(ListBind.Current, DataRowView).Row
             If aRow.RowState = DataRowState.Deleted OrElse aRow.RowState = DataRowState.Detached Then
                 ListData.AcceptChanges()
                 Return ListPosition()

@@ -43,7 +43,7 @@ Public Class HK_frmResultGet
             ListRow = ListData.NewRow
             JS_FixNull(ListRow)
         Else
-            ListRow = ListData.Rows(ListBind.Position)
+            ListRow = CType(ListBind.Current, DataRowView).Row
             If ListRow.RowState = DataRowState.Deleted OrElse
             ListRow.RowState = DataRowState.Detached Then
                 ' AcceptChanges removes deleted rows but also commits every other pending change

@@ -116,7 +116,7 @@ Public Class HR_clsAllowanceGift
             oRow = ListData.NewRow
             JS_FixNull(oRow)
         Else
-            oRow = ListData.Rows(ListBind.Position)
+            oRow = CType(ListBind.Current, DataRowView).Row
             If oRow.RowState = DataRowState.Deleted OrElse oRow.RowState = DataRowState.Detached Then
                 ListData.AcceptChanges()
                 oRow = ListPosition()

@@ -110,7 +110,7 @@ Public Class HR_clsAllowanceValue
             dr = ListData.NewRow
             JS_FixNull(dr)
         Else
-            dr = ListData.Rows(ListBind.Position)
+            dr = CType(ListBind.Current, DataRowView).Row
             If dr.RowState = DataRowState.Deleted OrElse dr.RowState = DataRowState.Detached Then
                 ' AcceptChanges drops deleted rows, then the lookup is repeated at the same
                 ' position on the shortened table.

@@ -146,9 +146,7 @@ Public Class HR_clsEmpAcciInsur
             jsRow = ListData.NewRow
             JS_FixNull(jsRow)
         Else
-            ' Position indexes ListData.Rows directly, which matches only while ListBind is
-            ' neither sorted nor filtered.
-            jsRow = ListData.Rows(ListBind.Position)
+            jsRow = CType(ListBind.Current, DataRowView).Row
             If jsRow.RowState = DataRowState.Deleted OrElse _
                    jsRow.RowState = DataRowState.Detached Then
                 ' AcceptChanges drops rows marked Deleted, and then the lookup is repeated.

@@ -108,7 +108,7 @@ Public Class HR_clsEmpBank
             JS_FixNull(_ar)
             Return _ar
         End If
-        Dim ar As DataRow = ListData.Rows(ListBind.Position)
+        Dim ar As DataRow = CType(ListBind.Current, DataRowView).Row
         ' AcceptChanges drops deleted rows, then the position is read again.
         If ar.RowState = DataRowState.Deleted OrElse ar.RowState = DataRowState.Detached Then
             ListData.AcceptChanges()

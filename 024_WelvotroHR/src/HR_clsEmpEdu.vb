@@ -87,7 +87,7 @@ Public Class HR_clsEmpEdu
             JS_FixNull(_ar)
             Return _ar
         End If
-        Dim ar As DataRow = ListData.Rows(ListBind.Position)
+        Dim ar As DataRow = CType(ListBind.Current, DataRowView).Row
         If ar.RowState = DataRowState.Deleted OrElse ar.RowState = DataRowState.Detached Then
             ListData.AcceptChanges()
             ar = ListPosition()

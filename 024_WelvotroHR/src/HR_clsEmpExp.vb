@@ -89,7 +89,7 @@ Public Class HR_clsEmpExp
             JS_FixNull(_ar)
             Return _ar
         End If
-        Dim ar As DataRow = ListData.Rows(ListBind.Position)
+        Dim ar As DataRow = CType(ListBind.Current, DataRowView).Row
         ' Deleted rows are accepted away, then the position is read again.
         If ar.RowState = DataRowState.Deleted OrElse ar.RowState = DataRowState.Detached Then
             ListData.AcceptChanges()

@@ -115,7 +115,7 @@ Public Class HR_clsEmpFamily
             R = ListData.NewRow
             JS_FixNull(R)
         Else
-            R = ListData.Rows(ListBind.Position)
+            R = CType(ListBind.Current, DataRowView).Row
             If R.RowState = DataRowState.Deleted OrElse R.RowState = DataRowState.Detached Then
                 ' AcceptChanges drops deleted rows from the table, so the position is read again.
                 ListData.AcceptChanges()

@@ -135,9 +135,7 @@ Public Class HR_clsEmpJob
             R = ListData.NewRow
             JS_Data.JS_FixNull(R)
         Else
-            ' Position is used as a row index into ListData, so a sorted or filtered ListBind
-            ' would point at the wrong row.
-            R = ListData.Rows(ListBind.Position)
+            R = CType(ListBind.Current, DataRowView).Row
             If R.RowState = DataRowState.Deleted OrElse R.RowState = DataRowState.Detached Then
                 ' Once Deleted rows leave Rows, the second call reads a live row.
                 ListData.AcceptChanges()

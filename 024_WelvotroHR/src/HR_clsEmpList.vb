@@ -267,7 +267,7 @@ Public Class HR_clsEmpList
             JS_Data.JS_FixNull(iRow)
             Return iRow
         End If
-        iRow = ListData.Rows(ListBind.Position)
+        iRow = CType(ListBind.Current, DataRowView).Row
         ' AcceptChanges drops rows marked deleted, so the same position is read again until it
         ' lands on a live row.
         If iRow.RowState = DataRowState.Deleted OrElse iRow.RowState = DataRowState.Detached Then

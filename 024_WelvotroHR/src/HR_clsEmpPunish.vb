@@ -136,8 +136,7 @@ Public Class HR_clsEmpPunish
             R = ListData.NewRow
             JS_Data.JS_FixNull(R)
         Else
-            ' Position indexes ListData.Rows directly, so ListBind must not be sorted or filtered.
-            R = ListData.Rows(ListBind.Position)
+            R = CType(ListBind.Current, DataRowView).Row
             If R.RowState = DataRowState.Deleted OrElse R.RowState = DataRowState.Detached Then
                 ' This commits all pending changes in the table, not just this row, before the
                 ' position is read again.

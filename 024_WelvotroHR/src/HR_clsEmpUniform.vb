@@ -150,9 +150,7 @@ Public Class HR_clsEmpUniform
             R = ListData.NewRow
             JS_Data.JS_FixNull(R)
         Else
-            ' Position indexes ListData.Rows directly. That matches the bound list only while
-            ' ListBind shows rows in table order, with no sort or filter.
-            R = ListData.Rows(ListBind.Position)
+            R = CType(ListBind.Current, DataRowView).Row
             If R.RowState = DataRowState.Deleted OrElse R.RowState = DataRowState.Detached Then
                 ' AcceptChanges drops Deleted rows from Rows, so the recursive call finds a live
                 ' row or recurses no further.

@@ -112,7 +112,7 @@ Public Class HR_clsFoods
             JS_FixNull(row)
             Return row
         Else
-            Dim row = ListData.Rows(ListBind.Position)
+            Dim row = CType(ListBind.Current, DataRowView).Row
             ' A row unchecked in the grid can be removed before the cancel button is clicked.
             ' AcceptChanges drops it, and the call repeats until the position points at a live
             ' row.

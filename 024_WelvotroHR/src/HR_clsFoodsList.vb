@@ -151,7 +151,7 @@ Public Class HR_clsFoodsList
             srow = ListData.NewRow()
             JS_Data.JS_FixNull(srow)
         Else
-            srow = ListData.Rows(ListBind.Position)
+            srow = CType(ListBind.Current, DataRowView).Row
             ' A deleted or detached row at the position is cleared by AcceptChanges and the lookup
             ' is repeated. It stops at a live row or at an empty position.
             If srow.RowState = DataRowState.Deleted OrElse srow.RowState = DataRowState.Detached Then

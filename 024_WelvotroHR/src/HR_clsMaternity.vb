@@ -119,7 +119,7 @@ Public Class HR_clsMaternity
             Row = ListData.NewRow
             JS_Data.JS_FixNull(Row)
         Else
-            Row = ListData.Rows(ListBind.Position)
+            Row = CType(ListBind.Current, DataRowView).Row
             If Row.RowState = DataRowState.Deleted OrElse Row.RowState = DataRowState.Detached Then
                 ' AcceptChanges drops deleted rows so the retry reads a live row, but it also
                 ' marks every pending add and edit in ListData as Unchanged.

@@ -160,7 +160,7 @@ Public Class HS_clsAllowance
     Public Function ListPosition() As DataRow
         If (ListBind.Count <= 0) Then Return ListData.NewRow
         Dim Row As DataRow
-        Row = ListData.Rows(ListBind.Position)
+        Row = CType(ListBind.Current, DataRowView).Row
         ' A deleted or detached row here makes AcceptChanges drop deleted rows and commit every
         ' pending change in ListData, not just this row. The lookup then repeats on the shortened
         ' table.

@@ -225,7 +225,7 @@ Public Class HS_clsBonusYear
             row = ListData.NewRow
             Return row
         Else
-            row = ListData.Rows(ListBind.Position)
+            row = CType(ListBind.Current, DataRowView).Row
 
             If row.RowState = DataRowState.Deleted OrElse row.RowState = DataRowState.Detached Then
                 ' AcceptChanges removes deleted rows but also commits every other pending change

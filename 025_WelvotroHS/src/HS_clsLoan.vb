@@ -152,7 +152,7 @@ Public Class HS_clsLoan
         ' With no rows, a detached blank row is returned so callers need no null check. Writes to
         ' it never reach ListData.
         If ListBind.Count <= 0 Then Return ListData.NewRow
-        Dim row As DataRow = ListData.Rows(ListBind.Position)
+        Dim row As DataRow = CType(ListBind.Current, DataRowView).Row
         If row.RowState = DataRowState.Deleted OrElse row.RowState = DataRowState.Detached Then
             ' AcceptChanges drops deleted rows and clears the change state of every row before the
             ' lookup is retried.

@@ -142,7 +142,7 @@ Public Class HS_clsPayment
         If ListBind.Count <= 0 Then Return ListData.NewRow
         ' If the current row was deleted or detached, AcceptChanges drops deleted rows and then
         ' the lookup runs again. This also commits every other pending change in ListData.
-        Dim ListDR As DataRow = ListData.Rows(ListBind.Position)
+        Dim ListDR As DataRow = CType(ListBind.Current, DataRowView).Row
         If ListDR.RowState = DataRowState.Deleted OrElse ListDR.RowState = DataRowState.Detached Then
             ListData.AcceptChanges()
             ListDR = ListPosition()

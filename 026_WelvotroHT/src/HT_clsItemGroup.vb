@@ -127,7 +127,7 @@ Public Class HT_clsItemGroup
 			JS_Data.JS_FixNull(rowMaster)
 			Return rowMaster
 		End If
-		rowMaster = ListData.Rows(ListBind.Position)
+		rowMaster = CType(ListBind.Current, DataRowView).Row
 		' AcceptChanges removes rows marked deleted, so the retry reads whichever row now sits
 		' at this position.
 		If rowMaster.RowState = DataRowState.Deleted OrElse rowMaster.RowState = DataRowState.Detached Then

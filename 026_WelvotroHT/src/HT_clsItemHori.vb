@@ -147,9 +147,7 @@ Public Class HT_clsItemHori
         If ListBind.Count <= 0 Then
             Return ListData.NewRow()
         End If
-        ' Assumes the binding position is the same as the index in ListData.Rows, so the binding
-        ' must not sort or filter.
-        Dim dr As DataRow = ListData.Rows(ListBind.Position)
+        Dim dr As DataRow = CType(ListBind.Current, DataRowView).Row
         If dr.RowState = DataRowState.Deleted OrElse dr.RowState = DataRowState.Detached Then
             ListData.AcceptChanges()
             dr = ListPosition()

@@ -168,7 +168,7 @@ Public Class HT_clsItemPrice
     ''' </summary>
     Public Function ListPosition() As DataRow
         If ListBind.Count <= 0 Then Return ListData.NewRow
-        Dim rowView As DataRow = ListData.Rows(ListBind.Position)
+        Dim rowView As DataRow = CType(ListBind.Current, DataRowView).Row
         ' Position indexes the bound view, which hides deleted rows, while Rows keeps them
         ' until AcceptChanges. So the index can hit a deleted row. Accepting the changes
         ' removes those rows before retrying.

@@ -167,7 +167,7 @@ Public Class HT_clsItemVert
 
     Public Function ListPosition() As DataRow
         If ListBind.Count > 0 Then
-            Dim ThisRow As DataRow = ListData.Rows(ListBind.Position)
+            Dim ThisRow As DataRow = CType(ListBind.Current, DataRowView).Row
             ' A row at Position may already be marked Deleted or Detached. AcceptChanges drops
             ' deleted rows from the table, and the recursive call then reads whichever live row
             ' now sits at that Position. This assumes the BindingSource is neither sorted nor

@@ -98,7 +98,7 @@ Public Class HT_clsMachineTimeSvr
 
     Public Function ListPosition() As DataRow
         If ListBind.Count > 0 Then
-            Dim Row As DataRow = ListData.Rows(ListBind.Position)
+            Dim Row As DataRow = CType(ListBind.Current, DataRowView).Row
             With Row
                 If .RowState = DataRowState.Deleted OrElse .RowState = DataRowState.Detached Then
                     ListData.AcceptChanges()

@@ -29,9 +29,7 @@ Public Class HT_clsSeniorDay
     End Sub
     Public Function ListPosition() As DataRow
         If ListBind.Count > 0 Then
-            ' Indexing Rows by the binding position assumes the binding source is neither sorted
-            ' nor filtered.
-            Dim Row As DataRow = ListData.Rows(ListBind.Position)
+            Dim Row As DataRow = CType(ListBind.Current, DataRowView).Row
             With Row
                 If .RowState = DataRowState.Deleted OrElse .RowState = DataRowState.Detached Then
                     ' AcceptChanges drops rows marked Deleted so the retry lands on a live row,

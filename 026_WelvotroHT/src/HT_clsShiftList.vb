@@ -209,7 +209,7 @@ Public Class HT_clsShiftList
             ListPosition = ListData.NewRow
             JS_FixNull(ListPosition)
         Else
-            ListPosition = ListData.Rows(ListBind.Position)
+            ListPosition = CType(ListBind.Current, DataRowView).Row
             ' A deleted or detached row can still sit at the binding position. AcceptChanges drops
             ' deleted rows from the table, and the lookup is then repeated against the shortened
             ' row list.

@@ -149,7 +149,7 @@ Public Class HT_clsShiftVert
             r = ListData.NewRow
             JS_Data.JS_FixNull(r)
         Else
-            r = ListData.Rows(ListBind.Position)
+            r = CType(ListBind.Current, DataRowView).Row
             ' A deleted or detached row at the position is cleared out by AcceptChanges, then the
             ' lookup runs again.
             If r.RowState = DataRowState.Deleted OrElse r.RowState = DataRowState.Detached Then

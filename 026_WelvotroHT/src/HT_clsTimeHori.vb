@@ -134,7 +134,7 @@ Public Class HT_clsTimeHori
 			JS_FixNull(drv)
 			Return drv
 		Else
-			Dim dr As DataRow = ListData.Rows(ListBind.Position)
+			Dim dr As DataRow = CType(ListBind.Current, DataRowView).Row
 			If dr.RowState = DataRowState.Deleted OrElse dr.RowState = DataRowState.Detached Then
 				' AcceptChanges drops deleted rows so the recursive call can land on a live row.
 				ListData.AcceptChanges()

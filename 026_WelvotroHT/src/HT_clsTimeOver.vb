@@ -129,9 +129,7 @@ Public Class HT_clsTimeOver
             dr = ListData.NewRow
             JS_FixNull(dr)
         Else
-            ' The binding position is used directly as an index into ListData.Rows, so it must
-            ' match the table's row order.
-            dr = ListData.Rows(ListBind.Position)
+            dr = CType(ListBind.Current, DataRowView).Row
             'Kiem  tra truong hop Ban du lieu vua insert ma chua Save thi no se co mot ban ghi bi bo
             If dr.RowState = DataRowState.Deleted OrElse dr.RowState = DataRowState.Detached Then
                 ' A deleted or detached row at this index is dropped by AcceptChanges, and the

@@ -145,7 +145,7 @@ Public Class HT_clsTimeVert
             r = ListData.NewRow()
             JS_FixNull(r)
         Else
-            r = ListData.Rows(ListBind.Position)
+            r = CType(ListBind.Current, DataRowView).Row
             ' The row at the binding position may already be deleted. AcceptChanges drops deleted
             ' rows, so the recursive call reads the row that now sits at that position.
             If r.RowState = DataRowState.Deleted OrElse r.RowState = DataRowState.Detached Then

@@ -103,9 +103,7 @@ Public Class HT_frmViewCheck1
     Private Sub RunSP2()
         ' Position is -1 before any check has run or when the check returned no rows.
         If ListBind.Position < 0 Then Exit Sub
-        ' Position indexes ListData.Rows directly, so this holds only while ListBind shows
-        ' ListData in its own row order.
-        Dim dr = ListData.Rows(ListBind.Position)
+        Dim dr = CType(ListBind.Current, DataRowView).Row
 
         Try
             With JS_Common.JS_SVR

@@ -242,7 +242,7 @@ Public Class MM_clsMaster
         If ListBind.Position < 0 Then
             dr = ListData.NewRow
         Else
-            dr = ListData.Rows(ListBind.Position)
+            dr = CType(ListBind.Current, DataRowView).Row
             If dr.RowState = DataRowState.Deleted OrElse _
                dr.RowState = DataRowState.Detached Then
                 ListData.AcceptChanges() : dr = ListPosition()

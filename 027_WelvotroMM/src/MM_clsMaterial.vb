@@ -281,7 +281,7 @@ Public Class MM_clsMaterial
 
         End If
         Dim myR As DataRow
-        myR = ListData.Rows(ListBind.Position)
+        myR = CType(ListBind.Current, DataRowView).Row
         If myR.RowState = DataRowState.Deleted OrElse myR.RowState = DataRowState.Detached Then
             ListData.AcceptChanges()
             myR = ListPosition()

@@ -152,7 +152,7 @@ Public Class MM_clsMove
         ' An empty list yields a new detached row so callers can index it without a null check;
         ' values written to that row are not kept in ListData.
         If ListData.Rows.Count <= 0 Then Return ListData.NewRow
-        Dim R As DataRow = ListData.Rows(ListBind.Position)
+        Dim R As DataRow = CType(ListBind.Current, DataRowView).Row
         ' A deleted or detached row at the binding position is cleared by AcceptChanges, and the
         ' position is read again.
         If R.RowState = DataRowState.Deleted Or R.RowState = DataRowState.Detached Then

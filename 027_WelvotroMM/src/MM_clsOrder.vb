@@ -258,7 +258,7 @@ Public Class MM_clsOrder
         ' With no rows this hands back a new detached row that is not in ListData, so values
         ' written to it are never saved or shown.
         If ListData.Rows.Count <= 0 Then Return ListData.NewRow
-        Dim _RowCur As DataRow = ListData.Rows(ListBind.Position)
+        Dim _RowCur As DataRow = CType(ListBind.Current, DataRowView).Row
         ' A deleted or detached row at the binding position cannot be read. AcceptChanges removes
         ' deleted rows, and the recursive call then re-reads the row at the new position.
         If _RowCur.RowState = DataRowState.Deleted OrElse _RowCur.RowState = DataRowState.Detached Then 'row is deleted or does not exist in the table

@@ -334,7 +334,7 @@ Public Class MM_clsProduct
     Function ListPosition() As DataRow
         'Truong hop chua co du lieu danng ky
         If ListData.Rows.Count <= 0 Then Return ListData.NewRow
-        Dim _getRow = ListData.Rows(ListBind.Position)
+        Dim _getRow = CType(ListBind.Current, DataRowView).Row
         'Neu dong danh sach la da xoa hoac bi tach roi (bang sua sai, loi) -> Chap nhan entry de -> Truy van lai de lay dong (quay de quy) -> Cho den khi lay duoc du lieu
         If _getRow.RowState = DataRowState.Deleted OrElse _getRow.RowState = DataRowState.Detached Then
             ' AcceptChanges removes deleted rows, which shifts row indexes. The recursive call

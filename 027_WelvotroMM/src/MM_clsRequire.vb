@@ -225,7 +225,7 @@ Public Class MM_clsRequire
     ''' </summary>
     Public Function ListPosition() As DataRow
         If ListData.Rows.Count <= 0 Then Return ListData.NewRow
-        Dim lRow As DataRow = ListData.Rows(ListBind.Position)
+        Dim lRow As DataRow = CType(ListBind.Current, DataRowView).Row
         ' A deleted or detached row at the binding position is cleared by AcceptChanges, and then
         ' the lookup runs again. AcceptChanges also commits every other pending change in
         ' ListData, which resets all row states to Unchanged.

@@ -142,7 +142,7 @@ Public Class MM_clsStatistic
         ' With no rows this returns a new detached row, so callers read and write a row that
         ' is never added to ListData.
         If ListData.Rows.Count <= 0 Then Return ListData.NewRow
-        Dim dr As DataRow = ListData.Rows(ListBind.Position)
+        Dim dr As DataRow = CType(ListBind.Current, DataRowView).Row
         ' AcceptChanges removes rows marked deleted so the lookup can land on a live row, but
         ' it also commits every pending change in ListData and leaves all rows Unchanged.
         If (dr.RowState = DataRowState.Deleted OrElse dr.RowState = DataRowState.Detached) Then

@@ -286,7 +286,7 @@ Public Class MM_clsCapacity
     ''' </summary>
     Public Function ListPosition() As DataRow
         If ListData.Rows.Count <= 0 Then Return ListData.NewRow
-        Dim R As DataRow = ListData.Rows(ListBind.Position)
+        Dim R As DataRow = CType(ListBind.Current, DataRowView).Row
         If R.RowState = DataRowState.Deleted OrElse R.RowState = DataRowState.Detached Then
             ListData.AcceptChanges()
             R = ListPosition()

@@ -179,7 +179,7 @@ Public Class QC_clsCheck
 
     Public Function ListPosition() As DataRow
         If ListBind.Count <= 0 Then Return ListData.NewRow
-        Dim row As DataRow = ListData.Rows(ListBind.Position)
+        Dim row As DataRow = CType(ListBind.Current, DataRowView).Row
         If row.RowState = DataRowState.Deleted OrElse row.RowState = DataRowState.Detached Then
             ListData.AcceptChanges()
             row = ListPosition()

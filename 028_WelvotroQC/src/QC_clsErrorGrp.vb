@@ -70,7 +70,7 @@ Public Class QC_clsErrorGrp
         ' With no rows, this returns a blank row that is not added to ListData.
         If ListBind.Count <= 0 Then Return ListData.NewRow
 
-        Dim drItem As DataRow = ListData.Rows(ListBind.Position)
+        Dim drItem As DataRow = CType(ListBind.Current, DataRowView).Row
         If drItem.RowState = DataRowState.Deleted OrElse drItem.RowState = DataRowState.Detached Then
             ' AcceptChanges removes deleted rows from the table, so the retry reads a live row at
             ' the current position.

@@ -64,7 +64,7 @@ Public Class QC_clsErrorLevel
             Return ListData.NewRow
         End If
 
-        Dim Row As DataRow = ListData.Rows(ListBind.Position)
+        Dim Row As DataRow = CType(ListBind.Current, DataRowView).Row
         With Row
             ' A deleted row stays in Rows until AcceptChanges drops it; the lookup then runs
             ' again.

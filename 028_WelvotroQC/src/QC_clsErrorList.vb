@@ -69,7 +69,7 @@ Public Class QC_clsErrorList
             Return ListData.NewRow
         End If
 
-        Dim Row As DataRow = ListData.Rows(ListBind.Position)
+        Dim Row As DataRow = CType(ListBind.Current, DataRowView).Row
         With Row
             ' Deleted rows stay in Rows until AcceptChanges removes them; after that the lookup is
             ' retried on the new position.

@@ -67,9 +67,7 @@ Public Class QC_clsQCMode
     ''' </summary>
     Public Function ListPosition() As DataRow
         If ListBind.Count > 0 Then
-            ' Position is used directly as an index into ListData.Rows, so this relies on the
-            ' bound view keeping table order.
-            Dim uRow As DataRow = ListData.Rows(ListBind.Position)
+            Dim uRow As DataRow = CType(ListBind.Current, DataRowView).Row
             If uRow.RowState = DataRowState.Deleted OrElse uRow.RowState = DataRowState.Detached Then
                 ' AcceptChanges removes rows marked deleted and commits pending changes on
                 ' every row. The lookup then repeats on the shifted rows.

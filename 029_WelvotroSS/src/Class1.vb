@@ -243,7 +243,7 @@ Public Class SS_clsWeighting
             dr = ListData.NewRow
             JS_Data.JS_FixNull(dr)
         Else
-            dr = ListData.Rows(ListBind.Position)
+            dr = CType(ListBind.Current, DataRowView).Row
             If (dr.RowState = DataRowState.Deleted) OrElse (dr.RowState = DataRowState.Detached) Then
                 ' AcceptChanges commits every pending change in ListData, not just this row.
                 ' That drops deleted rows before the position is read again.

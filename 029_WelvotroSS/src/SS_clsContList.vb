@@ -175,7 +175,7 @@ Public Class SS_clsContList
             dr = ListData.NewRow
             JS_Data.JS_FixNull(dr)
         Else
-            dr = ListData.Rows(ListBind.Position)
+            dr = CType(ListBind.Current, DataRowView).Row
 
             ' AcceptChanges drops rows marked deleted, so the recursive call reads whichever row
             ' now sits at the current position.

@@ -365,7 +365,7 @@ Public Class SS_clsIdentityList
             DR = ListData.NewRow
             JS_FixNull(DR)
         Else
-            DR = ListData.Rows(ListBind.Position)
+            DR = CType(ListBind.Current, DataRowView).Row
             ' AcceptChanges drops deleted rows and commits every other pending edit in ListData;
             ' the call then repeats, so the row now at Position is read again.
             If DR.RowState = DataRowState.Deleted OrElse DR.RowState = DataRowState.Detached Then

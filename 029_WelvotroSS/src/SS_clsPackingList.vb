@@ -110,7 +110,7 @@ Public Class SS_clsPackingList
             rHead = ListData.NewRow
             JS_Data.JS_FixNull(rHead)
         Else
-            rHead = ListData.Rows(ListBind.Position)
+            rHead = CType(ListBind.Current, DataRowView).Row
             If rHead.RowState = DataRowState.Deleted Or rHead.RowState = DataRowState.Detached Then
                 ListData.AcceptChanges()
                 rHead = ListPosition()

@@ -238,7 +238,7 @@ Public Class AD_clsUserList
             JS_Subs.JS_FixNull(nRow) ' Chuyển Null thành rỗng
         Else
             '2. LẤY LẠI VỊ TRÍ HIỆN HÀNH
-            nRow = ListData.Rows(ListBind.Position)
+            nRow = CType(ListBind.Current, DataRowView).Row
             If nRow.RowState = DataRowState.Deleted OrElse
                 nRow.RowState = DataRowState.Detached Then
                 ' AcceptChanges removes rows marked Deleted and commits all other pending changes

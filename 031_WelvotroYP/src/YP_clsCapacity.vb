@@ -85,9 +85,7 @@ Public Class YP_clsCapacity
             aRow = ListData.NewRow()
             JS_FixNull(aRow)
         Else
-            ' Position indexes ListData.Rows, which matches only while ListBind is unsorted and
-            ' unfiltered.
-            aRow = ListData.Rows(ListBind.Position)
+            aRow = CType(ListBind.Current, DataRowView).Row
             If aRow.RowState = DataRowState.Deleted Or aRow.RowState = DataRowState.Detached Then
                 ' AcceptChanges commits every pending change and removes rows marked Deleted, so
                 ' they are no longer sent by ListSave; the call then retries on the shortened

@@ -152,9 +152,7 @@ Public Class YP_clsItemSheet
             row = ListData.NewRow()
             JS_FixNull(row)
         Else
-            ' ListBind.Position is used directly as an index into ListData.Rows. That holds only
-            ' while ListBind has no sort or filter.
-            row = ListData.Rows(ListBind.Position)
+            row = CType(ListBind.Current, DataRowView).Row
             If (row.RowState = DataRowState.Deleted OrElse row.RowState = DataRowState.Detached) Then
                 ' AcceptChanges drops deleted rows so the position lands on a live row. Then the
                 ' lookup is repeated. This also commits every other pending change in ListData.

@@ -129,7 +129,7 @@ Public Class YP_clsWagePrice
             DR = ListData.NewRow
             JS_FixNull(DR)
         Else
-            DR = ListData.Rows(ListBind.Position)
+            DR = CType(ListBind.Current, DataRowView).Row
             ' A deleted or detached row at the current position is unusable. AcceptChanges drops
             ' deleted rows, and the recursive call then reads the position again.
             If DR.RowState = DataRowState.Deleted OrElse DR.RowState = DataRowState.Detached Then

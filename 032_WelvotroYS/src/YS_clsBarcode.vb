@@ -185,9 +185,7 @@ Public Class YS_clsBarcode
             drow = ListData.NewRow()
             JS_FixNull(drow)
         Else
-            ' The binding position is used as the row index, which holds only while ListBind has
-            ' no sort or filter.
-            drow = ListData.Rows(ListBind.Position)
+            drow = CType(ListBind.Current, DataRowView).Row
             If drow.RowState = DataRowState.Deleted OrElse drow.RowState = DataRowState.Detached Then
                 ' Accepting changes drops deleted rows, so the retry reads a live row.
                 ListData.AcceptChanges()

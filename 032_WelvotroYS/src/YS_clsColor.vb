@@ -203,9 +203,7 @@ Public Class YS_clsColor
             dr = ListData.NewRow()
             JS_Data.JS_FixNull(dr)
         Else
-            ' The binding position indexes ListData.Rows directly. This holds only while the view
-            ' keeps table order.
-            dr = ListData.Rows(ListBind.Position)
+            dr = CType(ListBind.Current, DataRowView).Row
             If dr.RowState = DataRowState.Deleted OrElse dr.RowState = DataRowState.Detached Then
                 ' Deleted rows are dropped so the index points at a live row. The recursion
                 ' repeats until it does.

@@ -172,7 +172,7 @@ Public Class YS_clsItem
             row = ListData.NewRow()
             JS_Data.JS_FixNull(row)
         Else
-            row = ListData.Rows(ListBind.Position)
+            row = CType(ListBind.Current, DataRowView).Row
             If row.RowState = DataRowState.Deleted OrElse
                row.RowState = DataRowState.Detached Then
 

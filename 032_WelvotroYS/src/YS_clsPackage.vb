@@ -191,7 +191,7 @@ Public Class YS_clsPackage
             dr = ListData.NewRow
             JS_FixNull(dr)
         Else
-            dr = ListData.Rows(ListBind.Position)
+            dr = CType(ListBind.Current, DataRowView).Row
             ' A deleted row can still sit at the binding position. AcceptChanges drops deleted
             ' rows from the table, and the call then runs again on the row now at that
             ' position.

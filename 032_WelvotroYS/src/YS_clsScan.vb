@@ -94,7 +94,7 @@ Public Class YS_clsScanB
             row = ListData.NewRow
             JS_FixNull(row)
         Else
-            row = ListData.Rows(ListBind.Position)
+            row = CType(ListBind.Current, DataRowView).Row
             ' Deleted rows can still sit at the bound position. AcceptChanges removes them, then
             ' the lookup runs again against the shrunken table.
             If row.RowState = DataRowState.Deleted OrElse row.RowState = DataRowState.Detached Then
@@ -225,7 +225,7 @@ Public Class YS_clsPacking
             row = ListData.NewRow
             JS_FixNull(row)
         Else
-            row = ListData.Rows(ListBind.Position)
+            row = CType(ListBind.Current, DataRowView).Row
             If row.RowState = DataRowState.Deleted OrElse row.RowState = DataRowState.Detached Then
                 ListData.AcceptChanges()
                 row = ListPosition()

@@ -208,9 +208,7 @@ Public Class YS_clsSize
             dr = ListData.NewRow()
             JS_Data.JS_FixNull(dr)
         Else
-            ' Position is used as an index into ListData.Rows. This matches the current row only
-            ' while the binding shows rows in table order.
-            dr = ListData.Rows(ListBind.Position)
+            dr = CType(ListBind.Current, DataRowView).Row
             If dr.RowState = DataRowState.Deleted OrElse dr.RowState = DataRowState.Detached Then
                 ' AcceptChanges drops deleted rows so the index lands on a live row. The recursion
                 ' repeats until it does or the position goes below zero.
