@@ -195,8 +195,8 @@ Public Class PM_frmOrderGMP
         Select Case e.Column.Name
             Case "DevDate"
                 Dim sl As DataRow = dgbItem.GetDataRow(e.RowHandle)
-                ' Rows whose QtyUM1RM is 1 or less are never highlighted, whatever their DevDate.
-                If sl.Item("QtyUM1RM") <= 1 Then Return
+                ' Rows whose QtyUM1RM is 0 or less are never highlighted, whatever their DevDate.
+                If sl.Item("QtyUM1RM") <= 0 Then Return
                 ' Negative when DevDate is before today. For example, a DevDate of yesterday gives
                 ' -1 and is shaded, while today gives 0 and is not.
                 Dim s1 As Long = DateDiff(DateInterval.Day, Today, sl.Item("DevDate"))

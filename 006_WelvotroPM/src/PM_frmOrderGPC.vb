@@ -180,8 +180,8 @@ Public Class PM_frmOrderGPC
         Select Case e.Column.Name
             Case "DevDate"
                 Dim mRow As DataRow = dgbItem.GetDataRow(e.RowHandle)
-                ' Rows whose QtyUM0RM is 1 or less are never highlighted.
-                If mRow("QtyUM0RM") <= 1 Then Exit Sub
+                ' Rows whose QtyUM0RM is 0 or less are never highlighted.
+                If mRow("QtyUM0RM") <= 0 Then Exit Sub
                 ' Only past dates count: yesterday gives -1 and is highlighted; today gives 0 and
                 ' is not.
                 If DateDiff(DateInterval.Day, Today, mRow("DevDate")) < 0 Then

@@ -177,8 +177,8 @@ Public Class PM_frmOrderGPO
         Select Case e.Column.Name
             Case "DevDate"
                 With dgbItem.GetDataRow(e.RowHandle)
-                    ' Rows whose QtyUM0RM is 1 or less are never highlighted, even when overdue.
-                    If .Item("QtyUM0RM") <= 1 Then Exit Sub
+                    ' Rows whose QtyUM0RM is 0 or less are never highlighted, even when overdue.
+                    If .Item("QtyUM0RM") <= 0 Then Exit Sub
                     ' A negative difference means DevDate is before today. A date of yesterday
                     ' gives -1 and is coloured; today gives 0 and is not.
                     If DateDiff(DateInterval.Day, Today, .Item("DevDate")) < 0 Then

@@ -173,8 +173,8 @@ Public Class PM_frmOrderGPR
         Select Case e.Column.Name
             Case "DevDate"
                 Dim Dr As DataRow = dgbItem.GetDataRow(e.RowHandle)
-                ' Lines with QtyUM1RM of 1 or less keep their normal colour.
-                If Dr("QtyUM1RM") <= 1 Then Exit Sub
+                ' Lines with QtyUM1RM of 0 or less keep their normal colour.
+                If Dr("QtyUM1RM") <= 0 Then Exit Sub
                 ' A negative day difference means DevDate is before today, so the line is overdue;
                 ' setting BackColor2 as well keeps the cell solid red.
                 If DateDiff(DateInterval.Day, Today, CDate(Dr("DevDate"))) < 0 Then

@@ -216,8 +216,8 @@ Public Class PM_frmOrderGSO
         Select Case e.Column.Name
             Case "DevDate"
                 Dim Row As DataRow = dgbItem.GetDataRow(e.RowHandle)
-                ' Lines with QtyUM0RM of 1 or less are never highlighted, whatever their date.
-                If Row("QtyUM0RM") <= 1 Then Exit Sub
+                ' Lines with QtyUM0RM of 0 or less are never highlighted, whatever their date.
+                If Row("QtyUM0RM") <= 0 Then Exit Sub
 
                 ' Tomato marks lines whose DevDate is before today. Example: DevDate yesterday
                 ' gives -1 and is highlighted; DevDate today gives 0 and is not.

@@ -184,8 +184,8 @@ Public Class PM_frmRequestGMP
         Select Case e.Column.Name
             Case "DevDate"
                 Dim _Dr As DataRow = dgbItem.GetDataRow(e.RowHandle)
-                ' Rows whose QtyUM1RM is 1 or less are never highlighted, even when overdue.
-                If _Dr("QtyUM1RM") <= 1 Then Exit Sub
+                ' Rows whose QtyUM1RM is 0 or less are never highlighted, even when overdue.
+                If _Dr("QtyUM1RM") <= 0 Then Exit Sub
                 ' A negative day count means DevDate is before today. For example, yesterday gives
                 ' -1 and is painted, while today gives 0 and is not.
                 If DateDiff(DateInterval.Day, Today, _Dr("DevDate")) < 0 Then

@@ -384,8 +384,8 @@ Public Class MM_rptMOschd
             Case "DueDate"
                 Dim DRV As DataRow = dgbGrid.GetDataRow(e.RowHandle)
                 Dim Dif As Long
-                ' Rows with a remaining quantity of 1 or less are never highlighted.
-                If DRV("QtyUM1RM") <= 1 Then Exit Sub
+                ' Rows with no remaining quantity are never highlighted.
+                If DRV("QtyUM1RM") <= 0 Then Exit Sub
                 ' A due date of yesterday gives -1 and is coloured, while today gives 0 and is
                 ' not.
                 Dif = DateDiff(DateInterval.Day, Today, CType(DRV("DueDate"), DateTime))
@@ -397,7 +397,7 @@ Public Class MM_rptMOschd
             ' case.
             Case OverDueCol
                 Dim DRV As DataRow = dgbGrid.GetDataRow(e.RowHandle)
-                If DRV("QtyUM1RM") <= 1 Then Exit Sub
+                If DRV("QtyUM1RM") <= 0 Then Exit Sub
                 e.Appearance.BackColor = Color.Tomato
                 e.Appearance.BackColor2 = Color.Tomato
 

@@ -345,9 +345,9 @@ Public Class MM_rptMRlogs
         Select Case e.Column.Name
             Case "DevDate"
                 Dim dr As DataRow = dgbGrid.GetDataRow(e.RowHandle)
-                ' Rows whose remaining quantity in unit 1 is 1 or less are never highlighted, even
+                ' Rows with no remaining quantity in unit 1 are never highlighted, even
                 ' when late.
-                If dr("QtyUM1RM") <= 1 Then Exit Sub
+                If dr("QtyUM1RM") <= 0 Then Exit Sub
                 ' A negative day difference means DevDate is before today. For example, a DevDate
                 ' of yesterday gives -1, so the cell is coloured.
                 If DateDiff(DateInterval.Day, Today, dr("DevDate")) < 0 Then

@@ -359,8 +359,8 @@ Public Class MM_rptMRtrial
         Select Case e.Column.Name
             Case "DevDate"
                 aDrow = DirectCast(dgbGrid.GetDataRow(e.RowHandle), DataRow)
-                ' Rows whose remaining quantity in unit 1 is 1 or less are left uncolored.
-                If aDrow("QtyUM1RM") <= 1 Then Exit Sub
+                ' Rows with no remaining quantity in unit 1 are left uncolored.
+                If aDrow("QtyUM1RM") <= 0 Then Exit Sub
                 ' Colored only when DevDate is strictly before today. For example, yesterday gives
                 ' -1 and turns red, while today gives 0 and stays plain.
                 If DateDiff(DateInterval.Day, Today, CDate(aDrow("DevDate"))) < 0 Then
