@@ -470,6 +470,10 @@ Out:
                     .Rows(i).SetColumnError("QtyUM1", "Dữ liệu sai sai rồi.")
                     .Rows(i).SetColumnError("QtyUM3", "Dữ liệu sai sai rồi.")
                 End If
+                If .Rows(i)("QtyUM2") * .Rows(i)("QtyUM3") < 0 Then
+                    .Rows(i).SetColumnError("QtyUM2", "Dữ liệu sai sai rồi.")
+                    .Rows(i).SetColumnError("QtyUM3", "Dữ liệu sai sai rồi.")
+                End If
 
                 'For Row
                 If .Rows(i).HasErrors Then .Rows(i).RowError = "Dòng này có Ô (Cell) bị báo lỗi"

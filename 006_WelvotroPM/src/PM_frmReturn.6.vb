@@ -83,6 +83,10 @@ Partial Public Class PM_frmReturn
                     Row.SetColumnError("QtyUM1", "Dữ liệu sai sai rồi.")
                     Row.SetColumnError("QtyUM3", "Dữ liệu sai sai rồi.")
                 End If
+                If Row.Item("QtyUM2") * Row.Item("QtyUM3") < 0 Then
+                    Row.SetColumnError("QtyUM2", "Dữ liệu sai sai rồi.")
+                    Row.SetColumnError("QtyUM3", "Dữ liệu sai sai rồi.")
+                End If
                 If Row.Item("VatID").Equals("") Then
                     Row.SetColumnError("VatID", "Ô (Cell) này bắt buộc nhập.") : dgvItem.Columns("VatID").Visible = True
                 End If
@@ -109,6 +113,7 @@ Partial Public Class PM_frmReturn
         ' Edits are ignored while iStatus is 1 or less.
         If iStatus <= 1 Then Return
         Dim PRow As DataRow = dgvItem.GetDataRow(e.RowHandle) : If PRow Is Nothing Then Return
+        Dim bNested As Boolean = False
 
         Select Case e.Column.Name
             Case "ItemID", "AbcID"
@@ -151,8 +156,8 @@ Partial Public Class PM_frmReturn
                 ' refreshed and IsCalculating is cleared.
                 On Error GoTo L1
                 ' A change that arrives while Calc is already running is not recalculated here. It
-                ' only falls through to the summary refresh and flag reset.
-                If Calc.IsCalculating Then GoTo L1
+                ' only falls through to the summary refresh and leaves the flag to the running pass.
+                If Calc.IsCalculating Then bNested = True : GoTo L1
                 ' The header currency and rate are copied in before each calculation, so a changed
                 ' header rate applies to the next edited cell.
                 Calc.OrglCalc.OrglID = cmbOrglID.Text : Calc.OrglCalc.OrglRate = nudOrglRate.Value
@@ -167,15 +172,15 @@ Partial Public Class PM_frmReturn
 
             Case "UMID", "QtyUM", "CostUM", "OrglAmt", "BaseAmt", "VatID", "OrglAmtVat", "BaseAmtVat"
                 On Error GoTo L1
-                If Calc.IsCalculating Then GoTo L1
+                If Calc.IsCalculating Then bNested = True : GoTo L1
                 Calc.OrglCalc.OrglID = cmbOrglID.Text : Calc.OrglCalc.OrglRate = nudOrglRate.Value
                 Calc.CalcQty(PRow, e.Column.Name, True)
                 ItemAdd()
         End Select
 ' Normal completion also runs through L1, so every handled edit refreshes the grid summary and
-' clears the calculating flag.
+' clears the calculating flag, unless a running pass owns it.
 L1:
-        dgvItem.UpdateSummary() : Calc.IsCalculating = False
+        dgvItem.UpdateSummary() : If Not bNested Then Calc.IsCalculating = False
     End Sub
     Private Sub dgvItem_RowCopied(sender As Object, e As EventArgs) Handles dgvItem.RowCopied, dgvTax.RowCopied
         With TryCast(sender, DataRow)
