@@ -334,8 +334,12 @@ Exit0:
         If iStatus > 1 Then Exit Sub
         If Not tabList.SelectedTabPage Is pageDoc Then Exit Sub
 
-        ' Automatic numbering is available only while viewing an existing order.
-        btnAutoID.Enabled = (iStatus = 1)
+        ' Automatic numbering is available only while viewing an existing order of a branch whose
+        ' IsEdit is set.
+        ' The branch combo is bound after txtMRowID and still shows the previous row here, so the
+        ' current row's branch is looked up.
+        Dim drBranch As DataRow = cmbBranchID(List.ListPosition()("BranchID").ToString)
+        btnAutoID.Enabled = (iStatus = 1 AndAlso drBranch IsNot Nothing AndAlso CBool(drBranch("IsEdit")))
         List.ListEdit()
         ItemLoad(False)
 
