@@ -504,9 +504,7 @@ Partial Public Class OM_frmReturn
             iStatus = 1
 
             .ListEdit()
-            ' RunWorkerAsync throws InvalidOperationException if the worker is still busy from an
-            ' earlier save.
-            bgrWorker.RunWorkerAsync()
+            If Not bgrWorker.IsBusy Then bgrWorker.RunWorkerAsync()
 
             Select Case List.Trans.iMsg
                 Case 1

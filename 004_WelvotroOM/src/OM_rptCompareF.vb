@@ -160,7 +160,7 @@ Public Class OM_rptCompareF
             If DataDetail Is Nothing Then Return False
             bReturn = True
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return bReturn
     End Function

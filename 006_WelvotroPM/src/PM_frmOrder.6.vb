@@ -48,8 +48,8 @@ Partial Public Class PM_frmOrder
         frm.Excel = String.Concat(MenuAllow.MenuID, "D.xlsx")
 
         If frm.ShowDialog = DialogResult.OK Then
-            ' Any error from here on jumps to L0, so the wait form is closed, but the flyout is
-            ' then not hidden.
+            ' Any error from here on jumps to L0, so the wait form is closed and the error is
+            ' shown, but the flyout is then not hidden.
             On Error GoTo L0
             JS_WaitFormShow()
 
@@ -70,6 +70,7 @@ Partial Public Class PM_frmOrder
             flpTools.HidePopup()
 L0:
             JS_WaitFormClose()
+            If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation)
         End If
         flpTools.Options.CloseOnOuterClick = True
     End Sub
