@@ -322,6 +322,7 @@ Public Class AP_GridColu
         With frm
             .GridID = Me.GridID
             .ShowDialog(Me)
+            .Dispose()
         End With
     End Sub
     ''' <summary>

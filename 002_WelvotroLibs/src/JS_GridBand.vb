@@ -174,7 +174,7 @@ Public Class JS_GridBand
     Private Sub RowDel(rowHandle As Integer)
         Dim r As DataRow = GetDataRow(rowHandle)
         If r Is Nothing Then Return
-        If r.Table.Columns.Contains("iLocked") AndAlso r("iLocked") > DeliLocked Then
+        If r.Table.Columns.Contains("iLocked") AndAlso JS_Funs.JS_IsNull(r("iLocked"), 0) > DeliLocked Then
             r.RowError = If(JS_Common.JS_LangID.Equals("EG"), "This row was locked: Deny delete", "Dòng này bị khóa: Cấm xóa")
             Return
         End If
