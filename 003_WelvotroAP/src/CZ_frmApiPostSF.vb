@@ -11,7 +11,7 @@ Public Class CZ_frmApiPostSF
 
     Private Sub grInput_CustomButtonClick(sender As Object, e As BaseButtonEventArgs) Handles grInput.CustomButtonClick
         If Not e.Button.Properties.Tag.Equals("Copy") Then Exit Sub
-        Clipboard.SetText(txtInputJson.Text, TextDataFormat.UnicodeText)
+        If Not String.IsNullOrEmpty(txtInputJson.Text) Then Clipboard.SetText(txtInputJson.Text, TextDataFormat.UnicodeText)
     End Sub
 
     Private Sub Me_ClickPrint(sender As Object, e As EventArgs) Handles JS_PrintBar1.ClickPrint
