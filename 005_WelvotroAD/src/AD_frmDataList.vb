@@ -118,6 +118,6 @@ Public Class AD_frmDataList
         btnMaint.Enabled = iStatus = 1
         btnIndex.Enabled = iStatus = 1
         btnBackup.Enabled = iStatus = 1
-        If iStatus = 3 Then txtCustomerID.Enabled = False
+        txtCustomerID.Enabled = iStatus <> 3
     End Sub
 End Class

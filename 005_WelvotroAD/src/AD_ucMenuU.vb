@@ -70,7 +70,7 @@ Public Class AD_ucMenuU
             .Dock = DockStyle.Fill
             .Height = 300
             .BackColor = JS_BackColor
-            .ForeColor = Me.ForeColor
+            .ForeColor = JS_ForeColor
             .ImageList = imlMenu
             .ImageIndex = 0
             .SelectedImageIndex = 2
@@ -140,15 +140,20 @@ Public Class AD_ucMenuU
             Dim myCallBack As New CallBack(Sub() CallForm(node))
             Invoke(myCallBack, New Object() {})
         Else
-            JS_WaitFormShow()
-            Dim m As New JS_MenuAllow
-            With m
-                .MenuID = node.Name
-                .MenuName = node.Text
-            End With
-            MenuMdi(m)
-            IsProcessing = False
-            JS_WaitFormClose()
+            Try
+                JS_WaitFormShow()
+                Dim m As New JS_MenuAllow
+                With m
+                    .MenuID = node.Name
+                    .MenuName = node.Text
+                End With
+                MenuMdi(m)
+            Catch ex As Exception
+                MessageBox.Show(ex.Message)
+            Finally
+                IsProcessing = False
+                JS_WaitFormClose()
+            End Try
         End If
     End Sub
     Private Sub NodeMouseDoubleClick(sender As Object, e As TreeNodeMouseClickEventArgs)

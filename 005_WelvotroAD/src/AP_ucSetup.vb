@@ -244,7 +244,7 @@ Public Class AP_ucSetup
             .Data_Get()
 
             ' The designer limits these editors to: SignatureH 0–100, the three decimal counts
-            ' 0–4, iApp 1–3, iInvVatE 0–2.
+            ' 0–4, iApp 0–3, iInvVatE 0–2.
             nudSignatureH.Value = .SignatureH
             nudDecOrgl.Value = .DecOrgl
             nudDecQty.Value = .DecQty
