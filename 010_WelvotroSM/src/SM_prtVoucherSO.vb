@@ -51,12 +51,11 @@ Public Class SM_prtVoucherSO
 
         Select Case AP.AP_Shared.SetupAD.CZID
             Case "PMP"
+                nudMargin.Value = 5
             Case Else
                 lblMargin.Visible = False
                 nudMargin.Value = 0
         End Select
-
-        nudMargin.Value = 5
         RptLoad()
     End Sub
 
