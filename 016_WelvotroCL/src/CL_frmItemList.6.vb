@@ -134,6 +134,7 @@ Partial Public Class CL_frmItemList
         flpTool.Options.CloseOnOuterClick = False
         Dim frm As New AP.AP_frmFileAttach
         With frm
+            .MenuAllow = MenuAllow.Clone
             .MenuID = MenuAllow.MenuID
             .MRowID = Me.txtItemID.Text
             .TopLevel = True
