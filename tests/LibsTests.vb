@@ -123,6 +123,63 @@ Public Class LibsTests
         End Try
     End Sub
 
+    ' Undo on the first of the rows shown leaves the screen browsing them (status 1), and a save whose handler fails says so.
+    <Fact>
+    Public Sub ActionBar_UndoOnTheFirstRowKeepsBrowsingAndAFailedSaveIsTold()
+        Dim rows As New DataTable
+        rows.Columns.Add("ID")
+        rows.Rows.Add("A") : rows.Rows.Add("B")
+        Dim screen As New JS_Form
+        Dim bar As New JS_ActionBar With {.Name = "JS_ActionBar1"}
+        screen.Controls.Add(bar)
+        AddHandler bar.ClickSave, Sub() Throw New InvalidOperationException("Lưu thử hỏng")
+        Try
+            screen.Show()
+            bar.DataSource = rows
+            Application.DoEvents()
+            Assert.Equal(0, bar.Position)
+            screen.iStatus = 3
+            Using Click("btnOK")
+                Session.Press(screen, "btnUndo")
+            End Using
+            Assert.Equal(1, screen.iStatus)
+            screen.iStatus = 3
+            Dim message As String = Nothing
+            Using WhenShown(Of JS_MsgShow)(Sub(box)
+                                               message = box.Msg
+                                               box.DialogResult = DialogResult.Cancel
+                                           End Sub)
+                Session.Press(screen, "btnSave")
+            End Using
+            Assert.Equal("Lưu thử hỏng", message)
+        Finally
+            screen.Dispose()
+        End Try
+    End Sub
+
+    ' A combo whose list is loaded again still finds its rows by key.
+    <Fact>
+    Public Sub Combo_FindsARowByKeyAfterItsListIsLoadedAgain()
+        Dim list = Function()
+                       Dim t As New DataTable
+                       t.Columns.Add("ID") : t.Columns.Add("Name")
+                       t.Rows.Add("A", "Một") : t.Rows.Add("B", "Hai")
+                       Return t
+                   End Function
+        Using combo As New JS_Combo
+            combo.Properties.ValueMember = "ID"
+            combo.DataSource = list()
+            combo.DataSource = list()
+            Assert.Equal("Hai", combo.ItemRow("B")("Name"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MoneyByWord_EnglishReadsFortyFiveWithAHyphenAndNoDoubleSpace()
+        Assert.Equal("Twelve thousand three hundred forty-five USD", JS_Funs.JS_MoneyByWord(12345D, "EG", "USD"))
+        Assert.Equal("One thousand two hundred fifty USD", JS_Funs.JS_MoneyByWord(1250D, "EG", "USD"))
+    End Sub
+
     Private Shared Sub Focus(screen As Form, field As String, value As String)
         Dim list = Session.Find(Of GridView)(screen, "dgvList")
         list.FocusedRowHandle = RowOf(list, field, value)

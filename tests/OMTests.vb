@@ -239,6 +239,28 @@ Public Class OMTests
                      lines.GetRowCellValue(0, "VatID") & " " & CDec(lines.GetRowCellValue(0, "AmtOfVat")).ToString("0.##"))
     End Sub
 
+    ' OV of class 0, with both books kept: its picker shows the vendor's class 1 receipt, which the picker's query takes for it.
+    <Fact>
+    Public Sub Invoice_OfClassZeroPickerShowsTheClassOneReceipt()
+        Clear()
+        Receipt()
+        Dim dual = JS_SetupAP.IsDual
+        JS_SetupAP.IsDual = True
+        Dim shown = -1
+        Try
+            Dim screen = Session.Open("OV")
+            Session.Press(screen, "btnAdd")
+            Session.Enter(screen, "slkObjectID", Vendor)
+            Session.Enter(screen, "cmbiData", "0")
+            Dim picker = Session.Find(Of DevExpress.XtraEditors.ButtonEdit)(screen, "txtOFID")
+            OnDialog(Of Welvotro.OM.OM_frmInvoiceGOF)(Sub(f) shown = Session.Find(Of GridView)(f, "dgvList").RowCount,
+                                                      Sub() picker.PerformClick(picker.Properties.Buttons(0)))
+        Finally
+            JS_SetupAP.IsDual = dual
+        End Try
+        Assert.Equal(1, shown)
+    End Sub
+
     ' Each report run as a grid on today's documents: the receipt against the order, what is left to deliver, the order's cost, the
     ' lines for the pivot and the vendor's progress; its pivot writes the same rows into its workbook, its print previews them.
     <Theory>
@@ -516,6 +538,19 @@ Public Class OMTests
         Pick(reopened, "OrderID", "T8OO-2")
         Assert.Equal(Item, CStr(Session.Find(Of GridView)(reopened, "dgbItemF").GetRowCellValue(0, "FItemID")))
         Assert.Equal("T8OM", CStr(Session.Find(Of GridView)(reopened, "dgvItemM").GetRowCellValue(0, "MItemID")))
+    End Sub
+
+    ' OO: the scrap grid's calculate button works out a scrap line's second quantity from its first.
+    <Fact>
+    Public Sub Order_ScrapCalculateWorksOutTheScrapLinesQuantities()
+        Dim screen = OrderTyped("T8OO-3")
+        Dim product = Session.Find(Of GridView)(screen, "dgbItemF").GetDataRow(0)
+        Dim scrap = product.Table.NewRow()
+        scrap.ItemArray = product.ItemArray
+        scrap("RowID") = "" : scrap("IsScrap") = True : scrap("QtyUM1") = 5D : scrap("QtyUM2") = 0D
+        product.Table.Rows.Add(scrap)
+        Invoke(Session.Find(Of Control)(screen, "btnCalcS"), "OnClick", EventArgs.Empty)
+        Assert.Equal(5D, CDec(scrap("QtyUM2")))
     End Sub
 
     ' OO: a new order saved with no number shows the number the server gave it; edited and saved, then typed into and undone before leaving

@@ -249,6 +249,37 @@ Public Class PMTests
         Assert.Equal({"-2"}, Rows("SELECT CAST(IM_fnQtyBal('" & Item & "', '', '', '" & Store & "', '', 1) AS SIGNED)"))
     End Sub
 
+    ' A discount typed in base currency on the receipt's tax page stays the same share of the line: when the quantity then doubles,
+    ' the discount doubles with it instead of dropping to nothing.
+    <Fact>
+    Public Sub Receipt_ADiscountTypedInBaseCurrencyFollowsALaterQuantity()
+        Clear()
+        Dim screen = NewReceipt("PI", 5D, 20000D)
+        Session.Find(Of GridView)(screen, "dgvTax").SetRowCellValue(0, "BaseAmtDis", 10000D)
+        Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
+        lines.SetRowCellValue(0, "QtyUM", 10D)
+        Assert.Equal("20000 180000", CDec(lines.GetRowCellValue(0, "BaseAmtDis")).ToString("0") & " " & CDec(lines.GetRowCellValue(0, "BaseAmtBefVat")).ToString("0"))
+    End Sub
+
+    ' Picking a debt object that takes no VAT on the receipt or return ticks the screen's no-VAT box.
+    <Theory>
+    <InlineData("PI")>
+    <InlineData("PT")>
+    Public Sub DebtObjectWithoutVat_TicksTheNoVatBox(code As String)
+        Clear()
+        Exec("UPDATE CL_tblObjectList SET IsNoneVat = 1 WHERE ObjectID = '" & Vendor & "'")
+        Try
+            JS_dtObject = Nothing
+            Dim screen = Session.Open(code)
+            Session.Press(screen, "btnAdd")
+            Session.Enter(screen, "slkDebtObjID", Vendor)
+            Assert.True(Session.Find(Of JS_CheckBox)(screen, "chkIsNoneVat").Checked)
+        Finally
+            Exec("UPDATE CL_tblObjectList SET IsNoneVat = 0 WHERE ObjectID = '" & Vendor & "'")
+            JS_dtObject = Nothing
+        End Try
+    End Sub
+
     ' On a saved receipt, starting to edit its line's cost (ShowingEditor reads the line's links) raises no error, and the new cost saves.
     <Fact>
     Public Sub Receipt_EditingASavedLinesCostSavesIt()
