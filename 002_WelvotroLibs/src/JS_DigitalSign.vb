@@ -92,10 +92,8 @@ Public Class JS_DigitalSign
                 Try
                     Dim rsaPrivateKey = TryCast(cert.PrivateKey, RSACryptoServiceProvider)
                     If rsaPrivateKey Is Nothing OrElse Not rsaPrivateKey.CspKeyContainerInfo.HardwareDevice Then Continue For
-                    If rsaPrivateKey.CspKeyContainerInfo.HardwareDevice Then
-                        KeyContainerName = rsaPrivateKey.CspKeyContainerInfo.UniqueKeyContainerName
-                        ProviderName = rsaPrivateKey.CspKeyContainerInfo.ProviderName
-                    End If
+                    KeyContainerName = rsaPrivateKey.CspKeyContainerInfo.UniqueKeyContainerName
+                    ProviderName = rsaPrivateKey.CspKeyContainerInfo.ProviderName
                 Catch ex As Exception
                     'do nothing
                     ' may be inaccessible but we don't care if we can't even see it

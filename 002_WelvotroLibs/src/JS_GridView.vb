@@ -155,7 +155,7 @@ Imports DevExpress.XtraEditors.Controls
         If Me.OptionsSelection.MultiSelect = True AndAlso Me.OptionsSelection.MultiSelectMode = DevExpress.XtraGrid.Views.Grid.GridMultiSelectMode.CellSelect Then
             Dim form As Object = Me.GridControl.FindForm()
             ' Only an XtraForm host is summed; MyBase.RaiseSelectionChanged below always runs.
-            If TypeOf form Is DevExpress.XtraEditors.XtraForm AndAlso Not form Is Nothing Then
+            If TypeOf form Is DevExpress.XtraEditors.XtraForm Then
                 ' SetSum is late bound on the MDI parent. Only cells of unbound Decimal columns
                 ' are summed.
                 Dim Js_form As Object = form.MdiParent

@@ -213,10 +213,9 @@ Public Class AD_clsMenuList
     End Function
 
     ''' <summary>
-    ''' The row is the binding's current item, or ListData.Rows at Position when that item is not
-    ''' a DataRowView. A negative position yields a new, unattached row with nulls fixed by
-    ''' JS_FixNull. A deleted or detached row triggers AcceptChanges, which drops deleted rows, and
-    ''' then the lookup runs again.
+    ''' The row is the binding's current item. A negative position yields a new, unattached row
+    ''' with nulls fixed by JS_FixNull. A deleted or detached row triggers AcceptChanges, which
+    ''' drops deleted rows, and then the lookup runs again.
     ''' </summary>
     Public Function ListPosition() As DataRow
         Dim row As DataRow
@@ -224,8 +223,7 @@ Public Class AD_clsMenuList
             row = ListData.NewRow
             JS_Data.JS_FixNull(row)
         Else
-            Dim view = TryCast(ListBind.Current, DataRowView)
-            row = If(view IsNot Nothing, view.Row, ListData.Rows(ListBind.Position))
+            row = CType(ListBind.Current, DataRowView).Row
             If row.RowState = DataRowState.Deleted OrElse row.RowState = DataRowState.Detached Then
                 ListData.AcceptChanges()
                 row = ListPosition()

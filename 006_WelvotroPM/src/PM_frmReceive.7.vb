@@ -42,7 +42,7 @@ ErrHandler:    Libs.JS_Funs.JS_WaitFormClose()
                 ' taken as the one ItemAdd just appended.
                 For i As Integer = 0 To ListCur.Count - 1
                     ItemAdd(1)
-                    dgvItem.SetRowCellValue(ItemRowHandle(List.ItemData.Rows(List.ItemData.Rows.Count - 1)), "ItemID", ListCur(i))
+                    dgvItem.SetRowCellValue(dgvItem.GetRowHandle(List.ItemData.Rows.Count - 1), "ItemID", ListCur(i))
                 Next
 
                 ' Drop rows whose ItemID is still empty after the selection is applied.
@@ -52,13 +52,6 @@ ErrHandler:    Libs.JS_Funs.JS_WaitFormClose()
 
         flpTools.Options.CloseOnOuterClick = True
     End Sub
-
-    Private Function ItemRowHandle(dr As DataRow) As Integer
-        For h As Integer = 0 To dgvItem.DataRowCount - 1
-            If dgvItem.GetDataRow(h) Is dr Then Return h
-        Next
-        Return DevExpress.XtraGrid.GridControl.InvalidRowHandle
-    End Function
 
     Private Sub txtPOID_KeyDown(sender As Object, e As KeyEventArgs) Handles txtPOID.KeyDown
         If e.KeyCode = Keys.Enter Then btnPOID_Click(btnPOID, New System.EventArgs)

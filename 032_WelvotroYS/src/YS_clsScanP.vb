@@ -99,7 +99,7 @@ Public Class YS_clsScanP
             row = ListData.NewRow()
             JS_FixNull(row)
         Else
-            row = CType(CType(ListBind.Current, DataRowView).Row, DataRow)
+            row = CType(ListBind.Current, DataRowView).Row
             If row.RowState = DataRowState.Deleted OrElse row.RowState = DataRowState.Detached Then
                 ' AcceptChanges removes deleted rows, so the retry reads the row now at the
                 ' current position.
