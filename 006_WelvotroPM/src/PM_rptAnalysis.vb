@@ -71,8 +71,7 @@ Public Class PM_rptAnalysis
         End With
 
 
-        ' RunSP swallows every exception and returns False, so a failed query ends here without
-        ' any message.
+        ' RunSP shows any exception to the user and returns False, so a failed query ends here.
         If Not RunSP() Then Return
 
         ' Case Else handles code 1, the print preview.
@@ -152,6 +151,7 @@ Public Class PM_rptAnalysis
             End If
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
     End Function
