@@ -100,7 +100,7 @@ Public Class PM_rptItemDetail
 
     ''' <summary>
     ''' Returns False when ReturnDataTable gives Nothing or when any exception is thrown. The
-    ''' exception is dropped, so callers just stop with no message.
+    ''' exception message is shown to the user before False is returned.
     ''' </summary>
     Public Function RunSP() As Boolean
         RunSP = False
@@ -133,6 +133,7 @@ Public Class PM_rptItemDetail
                 Return True
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 #End Region
