@@ -140,10 +140,11 @@ Public Class PM_rptItemSum
                 .SqlParaAdd("@OutputName", JS_OutputName)
                 DataDetail = .ReturnDataTable
             End With
-            ' Any exception above is caught and dropped, so a failed call returns False and Print
-            ' stops without showing any message.
+            ' Any exception above is caught and its message shown, so a failed call returns False
+            ' and Print stops.
             If DataDetail Is Nothing Then Exit Function Else _Return = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return _Return
     End Function
