@@ -97,8 +97,8 @@ Public Class PM_rptJournal
     End Sub
 
     ''' <summary>
-    ''' Any exception is swallowed and the function returns False, so a failed query shows nothing
-    ''' and Print simply returns.
+    ''' Any exception is shown to the user in a message and the function returns False, so Print
+    ''' simply returns.
     ''' </summary>
     Public Function RunSP() As Boolean
         RunSP = False
@@ -127,6 +127,7 @@ Public Class PM_rptJournal
             End With
             If DataDetail IsNot Nothing Then RunSP = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
     End Function
