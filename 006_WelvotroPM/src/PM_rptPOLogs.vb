@@ -210,6 +210,7 @@ Public Class PM_rptPOLogs
 
             If Not DataDetail Is Nothing Then _Result = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return _Result
     End Function
