@@ -48,13 +48,13 @@ Public Class PM_rptPOSchd
             JS_ShowAlert(Me, "Lịch in phải sau ngày hiện tại.", "Thông báo . . .")
             Return False
         End If
-        ' A range is rejected when Date2 is more than 93 days after the entered Date1. For
-        ' example, 1 Jan to 4 Apr (93 days) passes, but 1 Jan to 5 Apr (94 days) is refused.
-        If DateDiff(DateInterval.Day, AP_PeriodDate1.Date1, AP_PeriodDate1.Date2) > 93 Then
+        ' A range is rejected when Date2 is more than 93 days after today. For example, with
+        ' today 1 Jan, 4 Apr (93 days) passes, but 5 Apr (94 days) is refused.
+        If DateDiff(DateInterval.Day, Today, AP_PeriodDate1.Date2) > 93 Then
             JS_ShowAlert(Me, "Anh/Chị chỉ có thể in lịch nhận hàng trong vòng 90 ngày, kể từ hôm nay.", "Thông báo . . .")
             Return False
         End If
-        ' The checks above use the Date1 the user entered. Only after they pass is Date1 moved to
+        ' The checks above measure Date2 from today. Only after they pass is Date1 moved to
         ' today, so every report starts today whatever start date was typed.
         AP_PeriodDate1.Date1 = Today
         Return True
@@ -103,7 +103,7 @@ Public Class PM_rptPOSchd
                         + AP_RItemListed1.TextSelected + AP_ItemListed1.TextSelected + AP_ColorListed1.TextSelected _
                         + AP_SizeListed1.TextSelected
         End With
-        ' RunSP returns False on an exception or a Nothing result, and then nothing is shown.
+        ' RunSP returns False on an exception or a Nothing result, and then no report is shown.
         DataDetail = New DataTable
         If Not RunSP() Then Exit Sub
         Select Case _iReturn
@@ -168,7 +168,7 @@ Public Class PM_rptPOSchd
                 bRes = True
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return bRes
     End Function
