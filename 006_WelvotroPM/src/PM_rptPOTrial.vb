@@ -255,7 +255,7 @@ Public Class PM_rptPOTrial
             ' returns False.
             If DataDetail IsNot Nothing Then RunSP = True
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 
