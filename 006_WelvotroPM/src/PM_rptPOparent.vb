@@ -196,8 +196,8 @@ Public Class PM_rptPOparent
     End Sub
 
     ''' <summary>
-    ''' Returns True only when a table comes back. Any exception is swallowed, and the method
-    ''' returns False with no message.
+    ''' Returns True only when a table comes back. On any exception the error message is shown,
+    ''' and the method returns False.
     ''' </summary>
     Function RunSP() As Boolean
         RunSP = False
@@ -232,6 +232,7 @@ Public Class PM_rptPOparent
                 RunSP = True
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 #End Region
