@@ -152,6 +152,7 @@ Public Class PM_rptPOservice
             ' returns False.
             If Not DataDetail Is Nothing Then _bReturn = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return _bReturn
     End Function
