@@ -173,8 +173,8 @@ Public Class PM_rptPPmatrix
     ''' Lấy dữ liệu số liệu.
     ''' </summary>
     Function RunSP() As Boolean
-        ' Any exception, or a Nothing table, leaves the result False, and Print then stops without
-        ' showing anything.
+        ' Any exception is shown in a message; it or a Nothing table leaves the result False, and
+        ' Print then stops.
         RunSP = False
         Try
             With JS_SVR
@@ -196,6 +196,7 @@ Public Class PM_rptPPmatrix
             End With
             If DataDetail IsNot Nothing Then RunSP = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
     End Function
