@@ -217,9 +217,10 @@ Public Class PM_rptPRcomp
                 DataDetail = .ReturnDataTable()
             End With
             ' An empty table still counts as success. Only Nothing, or any exception caught below,
-            ' makes this False, and then Print stops without showing anything.
+            ' makes this False, and then Print stops without showing a report.
             If DataDetail IsNot Nothing Then RunSP = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 
