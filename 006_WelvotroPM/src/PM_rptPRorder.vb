@@ -185,8 +185,8 @@ Public Class PM_rptPRorder
     End Sub
 
     ''' <summary>
-    ''' Returns False when the call throws, because the exception is swallowed, or when no table
-    ''' comes back; Print then stops without showing anything.
+    ''' Returns False when the call throws, after its message is shown to the user, or when no table
+    ''' comes back; Print then stops without showing a report.
     ''' </summary>
     Public Function RunSP() As Boolean
         RunSP = False
@@ -217,7 +217,7 @@ Public Class PM_rptPRorder
             '
             If Not DataDetail Is Nothing Then RunSP = True
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 #Region "Thrill down"
