@@ -209,6 +209,7 @@ Public Class PM_rptPRtrack
             ' then stops without changing the grid.
             If Me.DataDetail IsNot Nothing Then RunSP = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
     End Function
