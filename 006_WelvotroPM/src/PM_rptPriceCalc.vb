@@ -169,6 +169,7 @@ Public Class PM_rptPriceCalc
             End With
             If DataDetail IsNot Nothing Then _Return = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return _Return
     End Function
