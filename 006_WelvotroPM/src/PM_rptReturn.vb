@@ -142,7 +142,7 @@ Public Class PM_rptReturn
         End Select
     End Sub
     ''' <summary>
-    ''' Returns True only when a table came back. Any exception leaves the result False and shows no
+    ''' Returns True only when a table came back. Any exception leaves the result False and shows its
     ''' message.
     ''' </summary>
     Function RunSP() As Boolean
@@ -173,6 +173,7 @@ Public Class PM_rptReturn
             End With
             If DataDetail IsNot Nothing Then RunSP = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Function
         End Try
     End Function
