@@ -339,7 +339,7 @@ Public Class PM_rptViewPivot
     Public Property ParaFR As New JS_ParaFR
     ''' <summary>
     ''' Runs the procedure into DataDetail. Returns True only when a table comes back; any exception
-    ''' returns False with no message.
+    ''' is shown to the user and returns False.
     ''' </summary>
     Public Function RunSP() As Boolean
         Dim _bolReturn As Boolean = False
@@ -368,6 +368,7 @@ Public Class PM_rptViewPivot
             End With
             If DataDetail IsNot Nothing Then _bolReturn = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return _bolReturn
     End Function
