@@ -120,9 +120,10 @@ Public Module DM_Menu
         Dim vType As Type
         For Each vType In vasTypes
             If vType.BaseType Is GetType(JS_Form) Then
+                Dim Obj As JS_Form = Nothing
                 Try
                     ' A type that fails here is skipped and the scan goes on.
-                    Dim Obj As JS_Form = TryCast(Activator.CreateInstance(Type.GetType(vType.FullName)), JS_Form)
+                    Obj = TryCast(Activator.CreateInstance(Type.GetType(vType.FullName)), JS_Form)
                     With Obj.Lang
                         .GetText(Obj)
                         ' A failed delete or save stops the whole scan, not just this form.
@@ -131,6 +132,8 @@ Public Module DM_Menu
                     End With
                     Obj.Close()
                 Catch Ex As Exception
+                Finally
+                    If Obj IsNot Nothing Then Obj.Dispose()
                 End Try
             End If
         Next
