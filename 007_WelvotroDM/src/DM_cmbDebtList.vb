@@ -103,6 +103,7 @@ Public Class DM_cmbDebtList
                 End If
             End If
         End With
+        frm.Dispose()
     End Sub
 
 End Class
