@@ -144,6 +144,7 @@ Public Class DM_frmChecking
             ' data.
             If DataList IsNot Nothing Then _Return = True
         Catch ex As Exception
+            JS_Funs.JS_ShowAlert(Me, ex.Message, "Thông báo . . .")
         End Try
 
         Return _Return
