@@ -220,15 +220,15 @@ Public Class DM_frmCredit
     Private Sub JS_ActionBar1_ClickUndo(ByVal Sender As System.Object, ByVal e As System.EventArgs) Handles JS_ActionBar1.ClickUndo
         Select Case iStatus
             Case 2
+                ' Undoing an add drops the uncommitted new row; undoing an edit reverts the row
+                ' values below.
+                List.ListBind.RemoveAt(JS_ActionBar1.Position)
+                List.ListData.AcceptChanges()
                 If List.ListCount > 0 Then
                     iStatus = 1
                 Else
                     iStatus = 0
                 End If
-                ' Undoing an add drops the uncommitted new row; undoing an edit reverts the row
-                ' values below.
-                List.ListBind.RemoveAt(JS_ActionBar1.Position)
-                List.ListData.AcceptChanges()
             Case 3
                 iStatus = 1
                 List.ListData.RejectChanges()
