@@ -177,7 +177,7 @@ Public Class DM_frmDebtList
         If JS_ErrorValidate(txtRefID) Or JS_ErrorValidate(cmbOrglID) Or JS_ErrorValidate(nudOrglRate) _
             Or JS_ErrorValidate(txtInvRemark) Then Return False
         '-- Kiem tra HDTD
-        If Not slkCreditID.Text.Equals("") Then
+        If Not slkCreditID.Text.Equals("") AndAlso slkCreditID.GetRowByKeyValue(slkCreditID.Text) IsNot Nothing Then
             Dim _Row As DataRow = slkCreditID.GetRowByKeyValue(slkCreditID.Text)
             If Not slkDebtObjID.Text.Equals(_Row("BankID")) Then
                 JS_Common.JS_ErrorPro.SetError(slkCreditID, "Hợp đồng tín dụng chọn không đúng (Khác mã ngân hàng)")
@@ -420,7 +420,7 @@ Public Class DM_frmDebtList
     Private Sub JS_ActionBar1_ClickUndo(ByVal Sender As System.Object, ByVal e As System.EventArgs) Handles JS_ActionBar1.ClickUndo
         Select Case iStatus
             Case 2
-                If List.ListCount < 1 Then
+                If List.ListCount < 2 Then
                     iStatus = 0
                 Else
                     iStatus = 1
