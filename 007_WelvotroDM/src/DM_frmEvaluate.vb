@@ -141,6 +141,10 @@ Public Class DM_frmEvaluate
             JS_ActionBar1.SaveEnable = False
         End With
     End Sub
+    Private Sub Header_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbBranchID.TextChanged, cldDocumentDate.TextChanged, cmbDebtAcctID.TextChanged, slkObjectID.TextChanged, cmbOrglID.TextChanged, nudOrglRate.TextChanged, cmbiData.TextChanged
+        ' A header change makes the computed rows stale, so Save waits for a new computation.
+        JS_ActionBar1.SaveEnable = False
+    End Sub
     Private Sub slkObjectID_EditValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles slkObjectID.EditValueChanged
         txtObjectName.Text = slkObjectID.GetColumnValue("ObjectName1", "")
     End Sub
