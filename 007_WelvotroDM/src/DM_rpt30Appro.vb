@@ -123,7 +123,8 @@ Public Class DM_rpt30Appro
                 Return .ExecNonTrans()
             End With
         Catch ex As Exception
-            ' Every exception is reported only as False.
+            ' Every exception is shown to the user and reported as False.
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         End Try
     End Function
