@@ -75,7 +75,7 @@ Public Class DM_rpt51Credit
         End With
 
         DataDetail = New DataTable
-        ' If RunSP returns False, Print stops here with no message.
+        ' If RunSP returns False, Print stops here; RunSP shows any exception message.
         If RunSP() = False Then Exit Sub
 
         Select Case _iReturn
@@ -109,7 +109,7 @@ Public Class DM_rpt51Credit
 #End Region
 #Region " Lấy dữ liệu từ SQL "
     ''' <summary>
-    ''' Any exception is swallowed and reported only as False.
+    ''' Any exception is shown to the user and reported as False.
     ''' </summary>
     Public Function RunSP() As Boolean
         RunSP = False
@@ -130,6 +130,7 @@ Public Class DM_rpt51Credit
             End With
             If DataDetail IsNot Nothing Then RunSP = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 #End Region
