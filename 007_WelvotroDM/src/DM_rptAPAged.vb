@@ -88,7 +88,7 @@ Public Class DM_rptAPAged
         End With
 
         DataDetail = New DataTable
-        ' RunSP swallows every exception and returns False. The run then stops silently, and the
+        ' RunSP shows the error message of any exception and returns False. The run then stops, and the
         ' grid keeps its previous data source.
         If Not RunSP() Then Exit Sub
         Select Case _iReturn
@@ -146,6 +146,7 @@ Public Class DM_rptAPAged
             ' An empty table still counts as success. Only a Nothing result returns False.
             If Not DataDetail Is Nothing Then RunSP = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 #End Region
