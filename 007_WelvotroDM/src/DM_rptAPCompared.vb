@@ -117,6 +117,7 @@ Public Class DM_rptAPCompared
         Dim iFrm As New CL.CL_frmSigner
         iFrm.MenuAllow = iMenuAllow
         iFrm.ShowDialog()
+        iFrm.Dispose()
         ' Reloads so signers changed in the dialog appear in the combo.
         cmbSigner.ReLoad()
     End Sub
@@ -153,12 +154,13 @@ Public Class DM_rptAPCompared
             .iReport = optBy.Value
             .Date3 = cldDate.DateTime
             .iFilter = CInt(nudDay.Value)
-            ' A negative index means no bank account is picked, and BankInfo then keeps whatever
-            ' ParaFR already held.
+            ' A negative index means no bank account is picked, and BankInfo is then cleared.
             If Not cmbBankAcnoID.ItemIndex < 0 Then
                 .BankInfo = CStr(cmbBankAcnoID.GetColumnValue("BankNo"))
                 .BankInfo = .BankInfo & " - " & cmbBankAcnoID.GetColumnValue("BankName")
                 .BankInfo = .BankInfo & " - " & cmbBankAcnoID.GetColumnValue("BankBranch")
+            Else
+                .BankInfo = ""
             End If
         End With
 
