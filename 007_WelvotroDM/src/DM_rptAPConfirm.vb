@@ -87,7 +87,7 @@ Public Class DM_rptAPConfirm
     End Sub
 
     ''' <summary>
-    ''' Returns False when the call throws (the error is swallowed) or yields Nothing. Of the dates,
+    ''' Returns False when the call throws (the error is shown to the user) or yields Nothing. Of the dates,
     ''' only Date2 is sent to the procedure.
     ''' </summary>
     Public Function RunSP() As Boolean
@@ -111,6 +111,7 @@ Public Class DM_rptAPConfirm
             End With
             If IsNothing(DataDetail) = False Then RunSP = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 
