@@ -171,8 +171,8 @@ Public Class DM_rptAPDebtLedger
     End Sub
 
     ''' <summary>
-    ''' Returns True only when the procedure gives back a table. Any exception is caught here and
-    ''' also gives False, so callers see no error text.
+    ''' Returns True only when the procedure gives back a table. Any exception is caught here,
+    ''' its message is shown to the user, and it also gives False.
     ''' </summary>
     Public Function RunSP() As Boolean
         Dim _iReturn As Boolean = False
@@ -199,6 +199,7 @@ Public Class DM_rptAPDebtLedger
 
             If Not DataDetail Is Nothing Then _iReturn = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return _iReturn
     End Function
