@@ -66,7 +66,7 @@ Public Class DM_rptAPDebtStaff
         End With
         '
         DataDetail = New DataTable
-        ' RunSP swallows its own exceptions, so a failure ends here with no message.
+        ' RunSP reports its own exceptions, so a failure ends here after its message.
         If RunSP() = False Then Exit Sub
         '
         Select Case iReturn
@@ -133,6 +133,7 @@ Public Class DM_rptAPDebtStaff
                 RunSP = True
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 
@@ -206,8 +207,8 @@ Public Class DM_rptAPDebtStaff
     Private Sub dgbGrid_RowCellClick(ByVal sender As Object, ByVal e As RowCellClickEventArgs) Handles dgbGrid.RowCellClick
         ' A non-negative handle means a data row, so group rows do not trigger a drill-down.
         If e.Clicks > 1 AndAlso e.RowHandle >= 0 Then
-            ' Column Name is compared case-insensitively because of Option Compare Text.
-            Dim FieldName As String = e.Column.Name
+            ' Column FieldName is compared case-insensitively because of Option Compare Text.
+            Dim FieldName As String = e.Column.FieldName
             If FieldName = "AccountID" OrElse FieldName = "ObjectID" Then
                 ' These fields are overwritten on the shared ParaFR. Print reassigns them before
                 ' the next run.
