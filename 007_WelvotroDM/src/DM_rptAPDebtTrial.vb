@@ -138,7 +138,7 @@ Public Class DM_rptAPDebtTrial
 
     ' A failed run leaves an empty table instead of the previous result.
     DataDetail = New DataTable
-    ' RunSP swallows errors and returns False, so a failure shows nothing and gives no message.
+    ' RunSP reports errors itself and returns False, so a failure shows no result.
     If Not RunSP() Then Exit Sub
 
     Select Case _iReturn
@@ -196,6 +196,7 @@ Public Class DM_rptAPDebtTrial
         bRunSP = True
       End If
     Catch ex As Exception
+      MessageBox.Show(ex.Message)
     End Try
     Return bRunSP
   End Function
@@ -251,7 +252,7 @@ Public Class DM_rptAPDebtTrial
     If e.Clicks > 1 Then
       ' Negative handles are group or special rows, which carry no document.
       If e.RowHandle >= 0 Then
-        Select Case e.Column.Name
+        Select Case e.Column.FieldName
           Case "AccountID", "ObjectID"
             ' ParaFR is changed in place. ObjectID and AccountID keep these values until the next
             ' Print sets them again.
