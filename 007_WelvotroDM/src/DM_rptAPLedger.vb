@@ -132,7 +132,7 @@ Public Class DM_rptAPLedger
   End Sub
 
   ''' <summary>
-  ''' Returns False on any exception, which is swallowed, and also when no table comes back. Callers
+  ''' Returns False on any exception, which is shown to the user, and also when no table comes back. Callers
   ''' just stop.
   ''' </summary>
   Public Function RunSP() As Boolean
@@ -160,6 +160,7 @@ Public Class DM_rptAPLedger
       If DataDetail IsNot Nothing Then RunSP = True
     Catch ex As Exception
       'Lỗi (chỉ kiểm tra thử nghiệm)
+      MessageBox.Show(ex.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
     End Try
   End Function
 
