@@ -131,8 +131,8 @@ Public Class DM_rptAPschd
     End Sub
 #End Region
     ''' <summary>
-    ''' Returns False when the call throws or yields no table. Any exception is dropped here without
-    ''' a message, and Print simply stops.
+    ''' Returns False when the call throws or yields no table. Any exception is shown in an alert
+    ''' panel, and Print stops.
     ''' </summary>
     Public Function RunSP() As Boolean
         Dim bResult As Boolean = False
@@ -158,7 +158,7 @@ Public Class DM_rptAPschd
             '................................................
             If Not DataDetail Is Nothing Then bResult = True
         Catch ex As Exception
-
+            AP_ShowAlertPanel(ex.Message)
         End Try
         Return bResult
     End Function
@@ -253,6 +253,7 @@ Public Class DM_rptAPschd
                     .DueDate = Row("DueDate")
                     .PrmDate = Row("PrmDate")
                     .ShowDialog()
+                    .Dispose()
                 End With
         End Select
     End Sub
