@@ -86,7 +86,7 @@ Public Class DM_rptARAged : Inherits JS_Form
         ' DataDetail is cleared before the run so a failed call cannot leave the previous result
         ' on screen.
         DataDetail = New DataTable
-        ' RunSP returns False on any exception or a Nothing table, and then nothing is shown.
+        ' RunSP returns False on any exception or a Nothing table, and then no report is shown.
         If Not RunSP() Then : Exit Sub : End If
 
         Select Case _iReturn
@@ -143,6 +143,7 @@ Public Class DM_rptARAged : Inherits JS_Form
             End With
             If Not DataDetail Is Nothing Then : RunSP = True : End If
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
     End Function
 
