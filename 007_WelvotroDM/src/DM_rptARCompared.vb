@@ -149,12 +149,14 @@ Public Class DM_rptARCompared
             .Date3 = cldDate.DateTime
             .iFilter = CInt(nudDay.Value)
 
-            ' ItemIndex is -1 when no bank account is picked. BankInfo then keeps whatever an
-            ' earlier print set, because ParaFR is reused across prints.
+            ' ItemIndex is -1 when no bank account is picked. BankInfo is then emptied, because
+            ' ParaFR is reused across prints.
             If cmbBankAcnoID.ItemIndex >= 0 Then
                 .BankInfo = cmbBankAcnoID.GetColumnValue("BankNo")
                 .BankInfo = .BankInfo & " - " & cmbBankAcnoID.GetColumnValue("BankName")
                 .BankInfo = .BankInfo & " - " & cmbBankAcnoID.GetColumnValue("BankBranch")
+            Else
+                .BankInfo = ""
             End If
 
         End With
