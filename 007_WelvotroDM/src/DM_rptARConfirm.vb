@@ -58,7 +58,7 @@ Public Class DM_rptARConfirm
         End With
         ' A fresh table here means a failed run does not leave the previous result in DataDetail.
         DataDetail = New DataTable
-        ' RunSP swallows exceptions, so a failed run stops here without any message.
+        ' RunSP reports exceptions itself, so a failed run stops here.
         If Not RunSP() Then Exit Sub
         Select Case _iReturn
             Case 2
@@ -108,6 +108,7 @@ Public Class DM_rptARConfirm
             ' An empty table still counts as success; only Nothing fails.
             If Not DataDetail Is Nothing Then RunSP = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 
