@@ -193,6 +193,7 @@ Public Class DM_rptARDebtLedger
             ' opening a report.
             If DataDetail IsNot Nothing Then RunSP = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Function
@@ -323,7 +324,7 @@ Public Class DM_rptARDebtLedger
                 ParaFR.EntryID = ""
                 ParaFR.ObjectID = dgbGrid2.GetRowCellValue(e.RowHandle, "ObjectID")
                 ParaFR.AccountID = dgbGrid2.GetRowCellValue(e.RowHandle, "AcctID")
-                DM_Print.DM_APLedger(ParaFR)
+                DM_Print.DM_ARLedger(ParaFR)
             Case "DocumentID", "DocumentDate"
                 Dim clsMnu2 As New JS_MenuAllow
                 With clsMnu2
