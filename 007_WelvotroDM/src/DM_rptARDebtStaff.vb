@@ -94,8 +94,8 @@ Public Class DM_rptARDebtStaff
     End Sub
 
     ''' <summary>
-    ''' Returns False on any exception or when no table comes back. The exception is not shown, so
-    ''' Print just stops without a message.
+    ''' Returns False on any exception or when no table comes back. The exception message is shown
+    ''' before Print stops.
     ''' </summary>
     Function RunSP() As Boolean
         RunSP = False
@@ -121,6 +121,7 @@ Public Class DM_rptARDebtStaff
             End With
             If DataDetail Is Nothing = False Then RunSP = True
         Catch objErr As Exception
+            MsgBox(objErr.Message, MsgBoxStyle.Critical, Me.Text)
         End Try
     End Function
 
