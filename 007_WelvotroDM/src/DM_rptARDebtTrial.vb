@@ -165,7 +165,7 @@ Public Class DM_rptARDebtTrial
     End Sub
 
     ''' <summary>
-    ''' Any exception is swallowed and returns False, so callers stop without an error message; True
+    ''' Any exception is shown to the user and returns False, so callers stop; True
     ''' only means a table came back, possibly with no rows.
     ''' </summary>
     Public Function RunSP() As Boolean
@@ -195,6 +195,7 @@ Public Class DM_rptARDebtTrial
             End With
             If DataDetail IsNot Nothing Then _bReturn = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return _bReturn
     End Function
