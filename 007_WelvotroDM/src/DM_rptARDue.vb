@@ -126,7 +126,7 @@ Public Class DM_rptARDue
 #End Region
 #Region "RunSP"
     ''' <summary>
-    ''' Any exception is swallowed and gives False; an empty table still gives True.
+    ''' Any exception is shown to the user and gives False; an empty table still gives True.
     ''' </summary>
     Public Function RunSP() As Boolean
         Dim _Ok As Boolean = False
@@ -151,6 +151,7 @@ Public Class DM_rptARDue
             End With
             If DataDetail IsNot Nothing Then _Ok = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return _Ok
     End Function
