@@ -133,8 +133,8 @@ Public Class DM_rptARLedger
         End Select
     End Sub
     ''' <summary>
-    ''' Any exception is swallowed and only yields False, so the caller shows nothing and gives no
-    ''' message.
+    ''' Any exception is shown to the user as a message and yields False, so the caller shows
+    ''' nothing.
     ''' </summary>
     Public Function RunSP() As Boolean
         RunSP = False
@@ -159,6 +159,7 @@ Public Class DM_rptARLedger
             End With
             If DataDetail IsNot Nothing Then RunSP = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 
