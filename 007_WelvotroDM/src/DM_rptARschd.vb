@@ -115,7 +115,7 @@ Public Class DM_rptARschd
 #Region "Run SP"
 
     ''' <summary>
-    ''' Any exception is swallowed and reported as False. True only means a table came back, and
+    ''' Any exception is shown to the user and reported as False. True only means a table came back, and
     ''' that table may have no rows.
     ''' </summary>
     Public Function RunSP() As Boolean
@@ -143,7 +143,7 @@ Public Class DM_rptARschd
             End With
             If Not DataDetail Is Nothing Then iBoolean = True
         Catch ex As Exception
-
+            AP.Func.AP_ShowAlertPanel(ex.Message)
         End Try
 
         Return iBoolean
@@ -246,6 +246,7 @@ Public Class DM_rptARschd
                             .DueDate = iDtr.Item("DueDate")
                             .PrmDate = iDtr.Item("PrmDate")
                             .ShowDialog()
+                            .Dispose()
                         End With
                 End Select
             End If
