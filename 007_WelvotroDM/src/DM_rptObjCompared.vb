@@ -108,6 +108,7 @@ Public Class DM_rptObjCompared : Inherits Libs.JS_Form
             ' combo.
             cmbSigner.ReLoad()
         End With
+        hForm.Dispose()
     End Sub
 
     Private Sub JS_PrintBar1_ClickGrid(sender As Object, e As EventArgs) Handles JS_PrintBar1.ClickGrid
@@ -153,12 +154,13 @@ Public Class DM_rptObjCompared : Inherits Libs.JS_Form
             ' CInt rounds the calc value to a whole number of days.
             .iFilter = CInt(nudDay.Value) 'Số ngày phản hồi
 
-            ' ItemIndex is below zero when no bank account is picked; BankInfo then keeps whatever
-            ' value ParaFR already held.
+            ' ItemIndex is below zero when no bank account is picked; BankInfo is then cleared.
             If cmbBankAcnoID.ItemIndex >= 0 Then
                 .BankInfo = cmbBankAcnoID.GetColumnValue("BankNo")
                 .BankInfo = .BankInfo & " - " & cmbBankAcnoID.GetColumnValue("BankName")
                 .BankInfo = .BankInfo & " - " & cmbBankAcnoID.GetColumnValue("BankBranch")
+            Else
+                .BankInfo = ""
             End If
         End With
 
@@ -227,6 +229,7 @@ Public Class DM_rptObjCompared : Inherits Libs.JS_Form
             End With
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return bRunSP
     End Function
