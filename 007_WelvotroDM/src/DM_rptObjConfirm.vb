@@ -125,8 +125,8 @@ Public Class DM_rptObjConfirm
     End Sub
 
     ''' <summary>
-    ''' Returns False if the call throws or gives back Nothing. Print then stops without showing
-    ''' anything.
+    ''' Returns False if the call throws (the error message is shown) or gives back Nothing.
+    ''' Print then stops without showing a report.
     ''' </summary>
     Public Function RunSP() As Boolean
         Dim _Return = False
@@ -149,6 +149,7 @@ Public Class DM_rptObjConfirm
             End With
             If DataDetail Is Nothing = False Then _Return = True
         Catch ex As Exception
+            XtraMessageBox.Show(ex.Message, Me.Text)
         End Try
         Return _Return
     End Function
