@@ -271,6 +271,7 @@ Public Class DM_rptObjDebtTrial
             End With
             If Not DataDetail Is Nothing Then RunSP = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 
