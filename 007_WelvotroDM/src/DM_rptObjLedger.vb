@@ -86,8 +86,8 @@ Public Class DM_rptObjLedger
             .ListID = "%"
             .OptionText = AP_Branch1.TextSelected & AP_AcctListed1.TextSelected & AP_ObjGrpList.TextSelected & AP_ObjectListed1.TextSelected
         End With
-        ' Cleared first so a failed run cannot leave the previous result in place. RunSP swallows
-        ' every exception and returns False, so a failed query just ends here with no message.
+        ' Cleared first so a failed run cannot leave the previous result in place. RunSP shows
+        ' any exception and returns False, so a failed query ends here after the error is shown.
         _DataDetail = New DataTable
         If Not RunSP() Then Exit Sub
         Select Case _iReturn
@@ -146,6 +146,7 @@ Public Class DM_rptObjLedger
             End If
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return _Return
     End Function
