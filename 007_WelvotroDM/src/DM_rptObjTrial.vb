@@ -159,8 +159,8 @@ Public Class DM_rptObjTrial
 
     End Sub
     Public Function RunSP() As Boolean
-        ' Any exception is caught and the result stays False. The caller then returns without
-        ' showing anything.
+        ' Any exception is caught, its message is shown and the result stays False. The caller
+        ' then returns without showing the report.
         RunSP = False
         Try
             With JS_SVR
@@ -181,7 +181,7 @@ Public Class DM_rptObjTrial
             End With
             If DataDetail IsNot Nothing Then RunSP = True
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
     Private Sub Me_Load(sender As Object, e As EventArgs) Handles MyBase.Load
