@@ -38,8 +38,10 @@ Public Class DMcmbDebtList
                 MenuID = .MenuID
             End With
 
-            ' Each call adds these handlers again, and a DataRefresh comes back into this
+            ' Each call replaces these handlers, and a DataRefresh comes back into this
             ' method.
+            RemoveHandler Combo.DataRefresh, AddressOf DataLoad
+            RemoveHandler Combo.MenuItemClick, AddressOf MenuItemClick
             AddHandler Combo.DataRefresh, AddressOf DataLoad
             AddHandler Combo.MenuItemClick, AddressOf MenuItemClick
         Else
@@ -50,6 +52,8 @@ Public Class DMcmbDebtList
                 MenuID = .MenuID
             End With
 
+            RemoveHandler ComboX.DataRefresh, AddressOf DataLoad
+            RemoveHandler ComboX.MenuItemClick, AddressOf MenuItemClick
             AddHandler ComboX.DataRefresh, AddressOf DataLoad
             AddHandler ComboX.MenuItemClick, AddressOf MenuItemClick
         End If
