@@ -117,9 +117,10 @@ Public Module HA_Menu
             If Type.BaseType Is GetType(JS_Form) Then
                 ' An exception from one form skips only that form. A False from LangDel or
                 ' LangSave ends the scan for all remaining forms.
+                Dim Frm As JS_Form = Nothing
                 Try
 
-                    Dim Frm As JS_Form = TryCast(Activator.CreateInstance(System.Type.GetType(Type.FullName)), JS_Form)
+                    Frm = TryCast(Activator.CreateInstance(System.Type.GetType(Type.FullName)), JS_Form)
                     With Frm.Lang
                         .GetText(Frm)
 
@@ -133,6 +134,8 @@ Public Module HA_Menu
 
                 Catch ex As Exception
 
+                Finally
+                    If Frm IsNot Nothing Then Frm.Dispose()
                 End Try
             End If
 
