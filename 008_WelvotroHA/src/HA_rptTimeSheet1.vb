@@ -181,8 +181,8 @@ Public Class HA_rptTimeSheet1
     End Sub
 
     ''' <summary>
-    ''' Returns True whenever a table comes back, even an empty one. Any exception is swallowed and
-    ''' yields False with no message.
+    ''' Returns True whenever a table comes back, even an empty one. Any exception is shown to the
+    ''' user and yields False.
     ''' </summary>
     Public Function RunSP() As Boolean
         Dim _bRunSP As Boolean = False
@@ -207,6 +207,7 @@ Public Class HA_rptTimeSheet1
 
             If Not DataDetail Is Nothing Then _bRunSP = True
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, Me.Text)
         End Try
         Return _bRunSP
     End Function
