@@ -7,7 +7,26 @@ Imports Welvotro.Libs.JS_Funs
 Public Class SM_Calc
 
 #Region "Properties"
+    Private _TransID As String
     Public Property TransID As String
+        Get
+            Return _TransID
+        End Get
+        Set(value As String)
+            _TransID = value
+            With QtyCalc
+                If {"SQ", "SO", "SV"}.Contains(value) Then
+                    .CostUM1 = ""
+                    .CostUM2 = ""
+                    .CostAmt = ""
+                Else
+                    .CostUM1 = "CostUM1"
+                    .CostUM2 = "CostUM2"
+                    .CostAmt = "CostAmt"
+                End If
+            End With
+        End Set
+    End Property
     Public Property IsCalculating As Boolean
     Public Property OrglCalc As New AP_clsOrglCalc
     Public Property VatCalc As New AP_clsVatCalc
