@@ -29,9 +29,9 @@ Public Class SM_ComGet
                       Select ItemID,
                              UMID1,
                              UMID2,
-                             QtyUM1 = Grouped.Sum(Function(x) CInt(x.QtyUM1)),
-                             QtyUM2 = Grouped.Sum(Function(x) CInt(x.QtyUM2)),
-                             BaseAmt = Grouped.Sum(Function(x) CInt(x.BaseAmt))
+                             QtyUM1 = Grouped.Sum(Function(x) CDec(x.QtyUM1)),
+                             QtyUM2 = Grouped.Sum(Function(x) CDec(x.QtyUM2)),
+                             BaseAmt = Grouped.Sum(Function(x) CDec(x.BaseAmt))
             ComData.Rows.Clear()
             If sql.Count > 0 Then
                 For i = 0 To sql.Count - 1
@@ -63,9 +63,9 @@ Public Class SM_ComGet
                       Let BaseAmt = JS_IsNull(row.Field(Of Decimal?)("BaseAmtBefVat"), 0)
                       Group QtyUM1, QtyUM2, BaseAmt By MRowID Into Grouped = Group
                       Select MRowID,
-                             QtyUM1 = Grouped.Sum(Function(x) CInt(x.QtyUM1)),
-                             QtyUM2 = Grouped.Sum(Function(x) CInt(x.QtyUM2)),
-                             BaseAmt = Grouped.Sum(Function(x) CInt(x.BaseAmt))
+                             QtyUM1 = Grouped.Sum(Function(x) CDec(x.QtyUM1)),
+                             QtyUM2 = Grouped.Sum(Function(x) CDec(x.QtyUM2)),
+                             BaseAmt = Grouped.Sum(Function(x) CDec(x.BaseAmt))
             ComData.Rows.Clear()
             If sql.Count > 0 Then
                 For i = 0 To sql.Count - 1
