@@ -94,13 +94,14 @@ Public Module SM_Menu
                 Try
                     ' A form that cannot be built without arguments throws and is skipped
                     ' silently.
-                    Dim fr As JS_Form = TryCast(Activator.CreateInstance(Type.GetType(item.FullName)), JS_Form)
-                    With fr.Lang
-                        ' A failed delete or save ends the whole run, leaving this form open and
-                        ' later forms unprocessed.
-                        .GetText(fr) : If Not .LangDel() Then Exit Sub
-                        If Not .LangSave() Then Exit Sub
-                    End With : fr.Close()
+                    Using fr As JS_Form = TryCast(Activator.CreateInstance(Type.GetType(item.FullName)), JS_Form)
+                        With fr.Lang
+                            ' A failed delete or save ends the whole run, leaving later forms
+                            ' unprocessed.
+                            .GetText(fr) : If Not .LangDel() Then Exit Sub
+                            If Not .LangSave() Then Exit Sub
+                        End With : fr.Close()
+                    End Using
                 Catch ex As Exception
                 End Try
             End If
