@@ -159,8 +159,8 @@ Public Class SM_clsMatrixDis
             dr = ListData.NewRow
             Libs.JS_Data.JS_FixNull(dr)
         Else
-            dr = Me.ListData.Rows(Me.ListBind.Position)
-            ' AcceptChanges removes deleted rows, so Position points into Rows again. It also
+            dr = CType(Me.ListBind.Current, DataRowView).Row
+            ' AcceptChanges removes deleted rows from ListData. It also
             ' commits every pending change in ListData, and the recursive call runs the same
             ' check.
             If dr.RowState = DataRowState.Deleted OrElse dr.RowState = DataRowState.Detached Then
