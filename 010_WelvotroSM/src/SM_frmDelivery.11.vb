@@ -114,6 +114,7 @@ Partial Public Class SM_frmDelivery
                 CalcSM.CalcAmt(rowNew, "BaseAmt")
             Next
         End If
+        frm.Dispose()
 
         flpTools.Options.CloseOnOuterClick = True
     End Sub
@@ -127,8 +128,8 @@ Partial Public Class SM_frmDelivery
         ' "XD.xlsx".
         frm.Excel = Me.MenuAllow.MenuID & "D" & ".xlsx"
         If frm.ShowDialog = DialogResult.OK Then
-            ' Any error from here jumps to L0, so the wait form still closes. Rows already
-            ' handled keep their changes, and the grids are not rebound.
+            ' Any error from here jumps to L0, so the wait form still closes and the error is
+            ' shown. Rows already handled keep their changes, and the grids are not rebound.
             On Error GoTo L0
 
             JS_WaitFormShow()
@@ -154,7 +155,9 @@ Partial Public Class SM_frmDelivery
             dgcAcct.DataSource = List.ItemBind
 L0:
             JS_WaitFormClose()
+            If Err.Number <> 0 Then JS_MsgBox(Err.Description, MsgBoxStyle.OkOnly, JS_MsgImage.Error, JS_MsgButton.OK)
         End If
+        frm.Dispose()
         flpTools.Options.CloseOnOuterClick = True
     End Sub
 
@@ -183,6 +186,7 @@ L0:
                 End With
             End If
         End With
+        frm.Dispose()
         flpTools.Options.CloseOnOuterClick = True
     End Sub
 
@@ -224,6 +228,7 @@ L0:
                 SO_Load()
             End If
         End With
+        frm.Dispose()
 
         flpTools.Options.CloseOnOuterClick = True
     End Sub
@@ -244,6 +249,7 @@ L0:
                 IS_Load()
             End If
         End With
+        frm.Dispose()
 
         flpTools.Options.CloseOnOuterClick = True
     End Sub
@@ -490,6 +496,7 @@ L0:
             Else
             End If
         End With
+        frm.Dispose()
 
     End Sub
 
@@ -523,7 +530,7 @@ L0:
         Try
             Dev.EntryPost(List.ListPosition)
         Catch ex As Exception
-
+            JS_MsgBox(ex.Message, MsgBoxStyle.OkOnly, JS_MsgImage.Error, JS_MsgButton.OK)
         End Try
     End Sub
 
