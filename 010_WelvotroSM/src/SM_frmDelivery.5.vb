@@ -175,6 +175,7 @@ Partial Public Class SM_frmDelivery
         If SetupSM.IsMonSVI = False Then
             If chkIsNoneVat.Checked = False AndAlso DateDiff(DateInterval.Month, cldDocumentDate.DateTime, cldInvDate.DateTime) <> 0 Then
                 JS_Common.JS_ErrorPro.SetError(Me.cldInvDate, "Ngày chứng từ và Ngày hóa đơn phải cùng tháng.")
+                GoTo ErrSave
             End If
         End If
         ' The truck is required only when CZID is HNF. The transport tab is brought forward so the
