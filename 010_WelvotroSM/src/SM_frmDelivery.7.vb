@@ -189,7 +189,7 @@ Partial Public Class SM_frmDelivery
                     .ItemName1 = CStr(row("ItemName1"))
                     .UMID1 = CStr(row("UMID1"))
                     .UMID2 = CStr(row("UMID2"))
-                    If .ShowDialog() Then
+                    If .ShowDialog() = System.Windows.Forms.DialogResult.OK Then
                         Dim r As DataRow = .SelectedRow()
                         If r Is Nothing Then Exit Sub
 
