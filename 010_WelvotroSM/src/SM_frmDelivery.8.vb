@@ -317,13 +317,14 @@ ErrorQty:
         If iStatus <> 1 Then Exit Sub
         If Not CType(e.Button, DevExpress.XtraEditors.Controls.EditorButton).Tag.Equals("SF") Then Exit Sub
         Dim drwList As DataRow = List.ListPosition()
-        Dim frm As New CZ_frmApiPostSF
+        Using frm As New CZ_frmApiPostSF
         With frm
             .MenuAllow = MenuAllow
             .MenuAllow.ParaFR.MRowID = drwList.Item("MRowID")
             .MenuAllow.ParaFR.EntryID = drwList("DocumentID")
             If .ShowDialog(Me) = DialogResult.OK Then JS_WaitFormClose()
         End With
+        End Using
     End Sub
     Private Sub dgvList_DataSourceChanged(sender As Object, e As EventArgs) Handles dgvList.DataSourceChanged
         ' Status 1 when the list has rows, otherwise 0.
