@@ -285,8 +285,8 @@ Partial Public Class SM_frmDelivery
             .TransID = MenuAllow.MenuID
             .BranchID = cmbBranchID.Text
             .iData = cmbiData.Text
-            .DebtObjID = slkObjectID.Text
-            .DebtObjName = txtObjectName.Text
+            .DebtObjID = slkDebtObjID.Text
+            .DebtObjName = txtDebtObjName.Text
             .DebtAcctID = "%"
             .RefDate = cldDocumentDate.DateTime
             .Memo1 = txtMemo1.Text
