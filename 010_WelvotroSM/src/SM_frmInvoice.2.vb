@@ -355,7 +355,10 @@ Partial Public Class SM_frmInvoice
         End If
 
         If Not AP.AP_Shared.SetupSM.IsMonSVI Then
-            If DateDiff(DateInterval.Month, cldDocumentDate.DateTime, cldInvDate.DateTime) <> 0 Then JS_Common.JS_ErrorPro.SetError(cldInvDate, "Ngày chứng từ và Ngày hóa đơn phải cùng tháng.")
+            If DateDiff(DateInterval.Month, cldDocumentDate.DateTime, cldInvDate.DateTime) <> 0 Then
+                JS_Common.JS_ErrorPro.SetError(cldInvDate, "Ngày chứng từ và Ngày hóa đơn phải cùng tháng.")
+                GoTo Goto_Error
+            End If
         End If
 
         ' When the chosen debt account has IsProj = 1, a project is required. The default is 0
