@@ -419,9 +419,9 @@ Err_Line:
                 ' gives a date 30 days later.
                 cldDebtDate.DateTime = cldDocumentDate.DateTime.AddDays(cmbPaymentID.GetColumnValue("DebtDayValue", 0))
             Case "D2"
-                ' D2 fixes the day within the document's month. The value must exist in that
-                ' month, and 31 in a 30-day month throws.
-                cldDebtDate.DateTime = New Date(cldDocumentDate.DateTime.Year, cldDocumentDate.DateTime.Month, cmbPaymentID.GetColumnValue("DebtDayValue"))
+                ' D2 fixes the day within the document's month. A day past the end of that
+                ' month gives the month's last day.
+                cldDebtDate.DateTime = New Date(cldDocumentDate.DateTime.Year, cldDocumentDate.DateTime.Month, System.Math.Min(CInt(cmbPaymentID.GetColumnValue("DebtDayValue")), Date.DaysInMonth(cldDocumentDate.DateTime.Year, cldDocumentDate.DateTime.Month)))
             Case "D3"
                 cldDebtDate.DateTime = JS_Date2(cldDocumentDate.DateTime)
             Case Else
