@@ -50,7 +50,7 @@ Partial Public Class SM_frmInvoice
         ' On a saved document (status 1) this opens the renumber dialog, and the number only
         ' changes if it returns OK.
         If iStatus = 1 Then
-            Dim F As New AP_frmReID
+            Using F As New AP_frmReID
             With F
                 .TransID = MenuAllow.MenuID
                 .TransName = Me.Text
@@ -68,6 +68,7 @@ Partial Public Class SM_frmInvoice
                 End If
 
             End With
+            End Using
         Else
             ' While adding or editing, the header must pass validation before a number is
             ' generated.
@@ -431,7 +432,7 @@ Partial Public Class SM_frmInvoice
     Private Sub txtSIID_ButtonClick(ByVal sender As Object, ByVal e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs) Handles txtSIID.ButtonClick
         If Not BefSave(1) Then Exit Sub
         flpTools.Options.CloseOnOuterClick = False
-        Dim Form As New SM_frmInvoiceGSI
+        Using Form As New SM_frmInvoiceGSI
         With Form
             .iData = cmbiData.Text
             .ObjectID = slkObjectID.Text
@@ -445,6 +446,7 @@ Partial Public Class SM_frmInvoice
                 SI_Load()
             End If
         End With
+        End Using
         flpTools.Options.CloseOnOuterClick = True
     End Sub
     Private Sub txtSIID_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles txtSIID.KeyDown
@@ -490,6 +492,7 @@ Partial Public Class SM_frmInvoice
                 ' relies on the position set by the save still being current.
                 Dev.EntryPost(List.ListPosition)
             Catch ex As Exception
+                XtraMessageBox.Show(Me, ex.Message, "Thông báo . . .")
             End Try
         End If
     End Sub
