@@ -402,7 +402,7 @@ L0:
                 End If
                 If .Rows(I)("PatternName").Equals("") Then
                     .Rows(I).SetColumnError("PatternName", "Ô (Cell) này bắt buộc nhập.")
-                    dgvItem.Columns("PatternName").Visible = True
+                    dgvPattern.Columns("PatternName").Visible = True
                 End If
                 If .Rows(I).HasErrors Then .Rows(I).RowError = "Dòng này có Ô (Cell) bị báo lỗi"
             Next
