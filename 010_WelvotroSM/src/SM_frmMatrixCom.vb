@@ -658,6 +658,7 @@ Public Class SM_frmMatrixCom
                 dgcItem.DataSource = List.ItemData
                 flpTools.HidePopup()
 json:           JS_WaitFormClose()
+                If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical)
             End If
         End With
         flpTools.Options.CloseOnOuterClick = True
@@ -673,6 +674,9 @@ json:           JS_WaitFormClose()
             End With
 
             If .ShowDialog = DialogResult.OK Then
+                ' A filter typed in the filter row is cleared first, so that the handle below is
+                ' the appended row's.
+                dgvItem.ActiveFilter.Clear()
                 With .SelectedList
                     For i As Integer = 0 To .Count - 1
                         Call ItemAddRow(1)
