@@ -751,7 +751,9 @@ L001:
             dgcItem.DataSource = List.ItemData
             flpTools.HidePopup()
 L001:
+            Dim sErr As String = Err.Description
             JS_WaitFormClose()
+            If sErr <> "" Then MsgBox(sErr, MsgBoxStyle.Exclamation, Me.Text)
         End If
         flpTools.Options.CloseOnOuterClick = True
     End Sub
