@@ -97,13 +97,14 @@ Public Class SM_frmMatrixDisGet
     End Sub
     Private Sub btnCalc_Click(sender As Object, e As EventArgs) Handles btnCalc.Click
         ' Any error in either calculation jumps to L0 so the wait form always closes; the error is
-        ' not reported, and if CalcC12 fails, CalcC03 does not run.
+        ' then shown to the user, and if CalcC12 fails, CalcC03 does not run.
         On Error GoTo L0
         Libs.JS_Funs.JS_WaitFormShow()
         Call CalcC12()
         Call CalcC03()
 L0:
         Libs.JS_Funs.JS_WaitFormClose()
+        If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical)
     End Sub
     Private Sub btnOK_Click(sender As Object, e As EventArgs) Handles btnOK.Click
         Call Selected(False)
