@@ -234,7 +234,7 @@ Partial Public Class SM_frmOrder
                     dgbOther.Columns("Margin2").Visible = True
                 End If
 
-                If row.Item("Margin2") < row.Item("QtyUM") AndAlso row.Item("Margin2") > 100 Then
+                If row.Item("Margin2") < row.Item("QtyUM") AndAlso row.Item("Margin2") > 0 Then
                     .SetColumnError("Margin2", "Biên độ mức trần phải >= Số lượng đơn hàng.")
                     dgbOther.Columns("Margin2").Visible = True
                 End If
