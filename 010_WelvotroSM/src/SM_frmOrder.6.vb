@@ -44,6 +44,7 @@ Partial Public Class SM_frmOrder
                         With CalcSM
                             If (.IsCalculating) Then Exit Sub
                             .IsCalculating = True
+                            On Error GoTo ExitSub
                             If SetupSM.IsUseSPM AndAlso {"SO2"}.Contains(xRow("FrameID")) = False Then
                                 xRow("UnitUM") = 0
                             End If
@@ -53,6 +54,7 @@ Partial Public Class SM_frmOrder
                             .OrglCalc.OrglRate = nudOrglRate.Value
                             .CalcAmt(xRow, "UnitUM")
                             .IsCalculating = False
+                            On Error GoTo 0
                         End With
                     End If
                 End With
