@@ -307,7 +307,7 @@ Partial Public Class SM_frmOrder
 
     Private Sub btnAddr_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddr.Click
         ' Addresses are looked up for the billing party, not the customer.
-        Dim dr As DataRow = AP_ObjAddr(slkDebtObjID.Text, txtObjectName1.Text, True)
+        Dim dr As DataRow = AP_ObjAddr(slkDebtObjID.Text, txtObjectName2.Text, True)
         If dr Is Nothing Then Exit Sub
 
         txtNationID.Text = dr("NationID")
