@@ -293,6 +293,7 @@ Finish:
             flpTools.HidePopup()
 L0:
             JS_WaitFormClose()
+            If Err.Number <> 0 Then MessageBox.Show(Err.Description) : Err.Clear()
         End If
         flpTools.Options.CloseOnOuterClick = True
     End Sub
@@ -362,7 +363,7 @@ L0:
                 txtSQID.Text = .MenuAllow.EntryID : List.SessionID = .SessionID
             End If
         End With
-        flpTools.Options.CloseOnOuterClick = True : SQ_Load()
+        flpTools.Options.CloseOnOuterClick = True : If FrmSO.DialogResult = DialogResult.OK Then SQ_Load()
     End Sub
     Private Sub txtSOID_ButtonClick(ByVal sender As Object, ByVal e As ButtonPressedEventArgs) Handles txtSOID.ButtonClick
         If Not BefSave(1) Then : Exit Sub : End If
@@ -374,7 +375,7 @@ L0:
                 txtSOID.Text = .MenuAllow.EntryID : List.SessionID = .SessionID
             End If
         End With
-        flpTools.Options.CloseOnOuterClick = True : SO_Load()
+        flpTools.Options.CloseOnOuterClick = True : If FrmSO.DialogResult = DialogResult.OK Then SO_Load()
     End Sub
 
     Private Sub SQ_Load()
