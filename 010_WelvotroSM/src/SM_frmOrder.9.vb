@@ -20,7 +20,7 @@ Partial Public Class SM_frmOrder
             Select Case ctrl.Tag
                 Case "SOCL"
                     ctrl.Visible = False
-                Case "SM61", "SM62", "SM63", "SM64", "SM66", "SM68", "SM72"
+                Case "SM61", "SM62", "SM63", "SM64", "SM66", "SM67", "SM68", "SM72"
                     ctrl.Visible = Not chkIsParent.Checked
                 Case "SM65"
                     ctrl.Visible = chkIsParent.Checked
