@@ -824,6 +824,7 @@ jp_AddRow:
             Me.flpTools.HidePopup()
 jp:
             JS_WaitFormClose()
+            If Err.Number <> 0 Then MessageBox.Show(Err.Description, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End If
 
         Me.flpTools.Options.CloseOnOuterClick = True
@@ -846,6 +847,7 @@ jp:
             Me.flpTools.HidePopup()
 jp:
             JS_WaitFormClose()
+            If Err.Number <> 0 Then MessageBox.Show(Err.Description, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End If
 
         Me.flpTools.Options.CloseOnOuterClick = True
