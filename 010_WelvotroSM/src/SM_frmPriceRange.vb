@@ -563,6 +563,7 @@ Public Class SM_frmPriceRange
             flpTools.HidePopup()
 EndF:
             Libs.JS_Funs.JS_WaitFormClose()
+            If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation)
         End If
         flpTools.Options.CloseOnOuterClick = True
     End Sub
