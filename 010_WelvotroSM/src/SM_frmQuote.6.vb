@@ -27,6 +27,7 @@ Partial Public Class SM_frmQuote
                 .EntryID1 = txtQuoteID.Text
                 .IsAuto = List.Trans.IsAuto
                 If .ShowDialog = Windows.Forms.DialogResult.OK Then txtQuoteID.Text = .EntryID2
+                .Dispose()
             End With
         Else
             If Not BefSave(1) Then Return
@@ -79,6 +80,7 @@ Partial Public Class SM_frmQuote
             .Content.MRowID = txtMRowID.Text
             .Content.DocID = txtQuoteID.Text
             .ShowDialog()
+            .Dispose()
         End With
     End Sub
     Private Sub btnCalc_Click(sender As Object, e As EventArgs) Handles btnCalc.Click
@@ -112,12 +114,14 @@ Partial Public Class SM_frmQuote
                 _Frm.ShowDialog()
                 ' The framework data is reloaded only when the setup dialog reports a change.
                 If _Frm.IsChanged Then Frw.DataLoad()
+                _Frm.Dispose()
             Case "UDS"
                 With New AP_frmDefaultStore
                     .MenuAllow = MenuAllow.Clone
                     .BranchID = cmbBranchID.Text
                     .TransID = MenuAllow.MenuID
                     .ShowDialog()
+                    .Dispose()
                 End With
             Case Else
                 If iStatus <> 1 Then Return
@@ -470,10 +474,14 @@ Partial Public Class SM_frmQuote
                             If Not R3("Selected") Then Continue For
                             Dim NewRow As DataRow = ItemAdd()
                             With NewRow
-                                ' The row index is taken as the last row, so this relies on
-                                ' ItemAdd appending the new line at the end.
-                                iRow = List.ItemData.Rows.Count - 1
-                                dgbItem.SetRowCellValue(iRow, "ItemID", R3("ItemID"))
+                                ' The grid row handle of the new line is looked up; if the line is
+                                ' not shown in the grid, the item is set on the row directly.
+                                iRow = dgbItem.GetRowHandle(List.ItemData.Rows.IndexOf(NewRow))
+                                If iRow >= 0 Then
+                                    dgbItem.SetRowCellValue(iRow, "ItemID", R3("ItemID"))
+                                Else
+                                    .Item("ItemID") = R3("ItemID")
+                                End If
                                 ' Each selected C03 row becomes a negative line, so a BaseAmtDis
                                 ' of 50,000 gives a line with BaseAmt -50,000 and its MatrixID in
                                 ' Remark2.
@@ -484,6 +492,7 @@ Partial Public Class SM_frmQuote
                             CalcSM.CalcQty(NewRow, "BaseAmt")
                         Next
                     End If
+                    .Dispose()
                 End With
                 flpTools.HidePopup()
             End If
@@ -513,6 +522,7 @@ Partial Public Class SM_frmQuote
                 flpTools.HidePopup()
 Err_:
                 JS_WaitFormClose()
+                If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation, "Thông báo . . .")
             End If
         End With
         flpTools.Options.CloseOnOuterClick = True
