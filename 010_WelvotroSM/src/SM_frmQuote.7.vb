@@ -20,16 +20,20 @@ Partial Public Class SM_frmQuote
 
             If .ShowDialog() = DialogResult.OK Then
 
+                ' A filter typed in the filter row is cleared first, so that the last row is the
+                ' appended one.
+                dgbItem.ActiveFilter.Clear()
                 For i = 0 To .SelectedList.Count - 1
                     ItemNew(1)
                     ' The row index Count - 1 assumes ItemNew appended its row at the end of
                     ' ItemData. Otherwise the ID lands on the wrong row.
-                    dgbItem.SetRowCellValue(List.ItemData.Rows.Count - 1, "ItemID", .SelectedList(i))
+                    dgbItem.SetRowCellValue(dgbItem.GetRowHandle(List.ItemData.Rows.Count - 1), "ItemID", .SelectedList(i))
                 Next
 
                 Libs.JS_Data.JS_DelRow(List.ItemData, "ItemID", "", 4)
             End If
 
+            .Dispose()
         End With
 
         flpTools.Options.CloseOnOuterClick = True
