@@ -248,7 +248,7 @@ Public Class SM_frmResultCom
         End If
 
         'Trùng ngày trong chính sách
-        If List.ListExists(txtMComID.Text, cldDate1.DateTime, cldDate1.DateTime) Then
+        If List.ListExists(txtMComID.Text, cldDate1.DateTime, cldDate2.DateTime) Then
             With JS_Common.JS_Msg
                 .Msg1 = "Khoản CPBH này đã tính rồi."
                 .Msg2 = "Duplicated"
