@@ -339,8 +339,8 @@ Partial Public Class SM_frmReturn
             .MenuAllow = MenuAllow.Clone
             .TransID = MenuAllow.MenuID : .BranchID = cmbBranchID.Text
             .iData = cmbiData.Text
-            .DebtObjID = slkObjectID.Text : .DebtObjName = txtObjectName.Text : .DebtAcctID = "%" : .RefDate = cldDocumentDate.DateTime : .Memo1 = txtMemo1.Text : .IsBal = False
-            If _frm.ShowDialog() Then
+            .DebtObjID = slkDebtObjID.Text : .DebtObjName = txtDebtObjName.Text : .DebtAcctID = "%" : .RefDate = cldDocumentDate.DateTime : .Memo1 = txtMemo1.Text : .IsBal = False
+            If _frm.ShowDialog() = DialogResult.OK Then
                 Dim dr As DataRow = .SelectedRow()
                 ' Without a selected balance row, the debt fields are left as they were.
                 If dr Is Nothing Then Exit Sub
