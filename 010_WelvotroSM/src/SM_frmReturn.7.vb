@@ -370,6 +370,7 @@ Partial Public Class SM_frmReturn
                         SB_Load()
                     End If
                 End With
+                Frm.Dispose()
             Case "SB"
                 Dim Frm As New SS.SS_frmIdentityRget
                 With Frm
@@ -386,6 +387,7 @@ Partial Public Class SM_frmReturn
                         SB_Load()
                     End If
                 End With
+                Frm.Dispose()
         End Select
     End Sub
 
@@ -503,6 +505,7 @@ ErrorTrap:
             If .ShowDialog = DialogResult.OK Then
             End If
         End With
+        Frm.Dispose()
         flpTools.Options.CloseOnOuterClick = True
     End Sub
 
@@ -529,6 +532,7 @@ ErrorTrap:
             .DebtAcctID = txtDebtAcctID.Text
             .ShowDialog(Me)
         End With
+        Frm.Dispose()
         flpTools.Options.CloseOnOuterClick = True
     End Sub
 
