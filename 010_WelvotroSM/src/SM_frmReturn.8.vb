@@ -150,6 +150,7 @@ Continue0:
             flpTools.HidePopup()
 ErrLine:
             JS_WaitFormClose()
+            If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Critical)
         End If
 
         '--------------------------------------------------
@@ -491,11 +492,12 @@ Continue0:
 
         '--------------------------------------------------
         JS_WaitFormClose()
-        ' Any exception from EntryPost is caught and dropped here, so the worker still completes
+        ' Any exception from EntryPost is caught and shown here, so the worker still completes
         ' normally.
         Try
             Dev.EntryPost(List.ListPosition)
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
     End Sub
 #End Region
