@@ -83,11 +83,11 @@ Public Class SM_prtVoucherSI : Inherits JS_Form
         If e.Control Then
             Select Case e.KeyCode
                 Case Keys.D1, Keys.NumPad1
-                    optReport.EditValue = "SI1"
+                    If optReport.Properties.Items(0).Enabled Then optReport.EditValue = "SI1"
                 Case Keys.D2, Keys.NumPad2
                     optReport.EditValue = "SI2"
                 Case Keys.D3, Keys.NumPad3
-                    optReport.EditValue = "InvVat"
+                    If optReport.Properties.Items(2).Enabled Then optReport.EditValue = "InvVat"
                 Case Keys.D4
                     optReport.EditValue = "GJ1"
             End Select
