@@ -63,13 +63,15 @@ Public Class SM_prtVoucherSQ
             .AllowGet()
         End With
 
-        With New CL_frmSigner
-            .MenuAllow = SignerAllow
-            .ShowDialog()
+        Using frm As New CL_frmSigner
+            With frm
+                .MenuAllow = SignerAllow
+                .ShowDialog()
 
-            ' Reload so signers changed in the dialog appear.
-            cmbSigner.ReLoad()
-        End With
+                ' Reload so signers changed in the dialog appear.
+                cmbSigner.ReLoad()
+            End With
+        End Using
     End Sub
 
     Private Sub ClickPrint(sender As Object, e As EventArgs) Handles JS_PrintBar1.ClickPrint
