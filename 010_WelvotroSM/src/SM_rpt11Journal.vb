@@ -137,8 +137,8 @@ Public Class SM_rpt11Journal
     Public Property ParaFR As JS_ParaFR = New JS_ParaFR
 
     ''' <summary>
-    ''' Returns False when the call throws or yields no table. The exception is swallowed and no
-    ''' message is shown here.
+    ''' Returns False when the call throws or yields no table. The exception message is shown to
+    ''' the user here.
     ''' </summary>
     Public Function RunSP() As Boolean
         RunSP = False
@@ -185,6 +185,7 @@ Public Class SM_rpt11Journal
 
             RunSP = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 
