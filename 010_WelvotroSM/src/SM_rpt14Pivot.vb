@@ -335,7 +335,7 @@ Public Class SM_rpt14Pivot
 
     End Sub
     ''' <summary>
-    ''' Returns False when the call throws, since the exception is swallowed. A non-null table
+    ''' Returns False when the call throws, after showing the error message. A non-null table
     ''' counts as success even with zero rows.
     ''' </summary>
     Function RunSP() As Boolean
@@ -374,6 +374,7 @@ Public Class SM_rpt14Pivot
             End With
             If DataFR IsNot Nothing Then mReturn = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return mReturn
     End Function
