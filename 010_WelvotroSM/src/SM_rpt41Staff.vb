@@ -64,7 +64,7 @@ Public Class SM_rpt41Staff
             .OptionText = AP_Branch1.TextSelected & AP_ObjListed1.TextSelected & AP_StaffListed1.TextSelected & AP_ItemGrpListed1.TextSelected & AP_ItemListed1.TextSelected
         End With
         DataFR = New DataTable
-        ' RunSP swallows exceptions and returns False, so a failed query ends here with no
+        ' RunSP shows the error and returns False, so a failed query ends here after the
         ' message.
         If RunSP() = False Then Exit Sub
         Select Case iReturn
@@ -124,7 +124,7 @@ Public Class SM_rpt41Staff
             ' A Nothing result counts as failure; an empty table still counts as success.
             If DataFR IsNot Nothing Then RunSP = True
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Function
