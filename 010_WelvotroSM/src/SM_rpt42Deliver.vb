@@ -65,7 +65,7 @@ Public Class SM_rpt42Deliver
                             AP_ItemGrpListed1.TextSelected + AP_ItemListed1.TextSelected
         End With
 
-        ' A failed call returns False because the exception is caught, so nothing is shown. An
+        ' A failed call reports the error and returns False, so no result is shown. An
         ' empty table still counts as success.
         DataFR = New DataTable
         If RunSP() = False Then Exit Sub
@@ -128,6 +128,7 @@ Public Class SM_rpt42Deliver
             ' Only a Nothing result fails. Zero rows return True.
             If DataFR Is Nothing = False Then RunSP = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
     Private Sub Me_Load(sender As Object, e As EventArgs) Handles MyBase.Load
