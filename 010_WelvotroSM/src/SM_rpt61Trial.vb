@@ -184,7 +184,7 @@ Public Class SM_rpt61Trial
     End Sub
 
     ''' <summary>
-    ''' Any exception is swallowed and returns False with no message. True means a table came back,
+    ''' Any exception shows its message to the user and returns False. True means a table came back,
     ''' even one with no rows.
     ''' </summary>
     Public Function RunSP() As Boolean
@@ -216,6 +216,7 @@ Public Class SM_rpt61Trial
             End With
             If Not DataDetail Is Nothing Then RunSP = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 
