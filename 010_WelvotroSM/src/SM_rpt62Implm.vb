@@ -268,11 +268,12 @@ Public Class SM_rpt62Implm
                 .SqlParaAdd("@OutputName", JS_OutputName)
                 DataSO = .ReturnDataTable()
             End With
-            ' Any exception is swallowed above and leaves the result False, so the caller exits
+            ' Any exception is reported below and leaves the result False, so the caller exits
             ' without touching the grids.
             If Not DataSO Is Nothing Then RunSP = True
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 #End Region
