@@ -110,8 +110,8 @@ Public Class SM_rpt63Logs
         End Select
     End Sub
     ''' <summary>
-    ''' Returns True only when a non-null table came back; any exception is caught here and yields
-    ''' False with no message.
+    ''' Returns True only when a non-null table came back; any exception is caught here, shown to the
+    ''' user, and yields False.
     ''' </summary>
     Function RunSP() As Boolean
         RunSP = False
@@ -142,6 +142,7 @@ Public Class SM_rpt63Logs
             End With
             If DataFR IsNot Nothing Then RunSP = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
     Private Sub Me_Activated(sender As Object, e As EventArgs) Handles Me.Activated
