@@ -72,8 +72,8 @@ Public Class SM_rpt64Schd
 
     End Sub
     ''' <summary>
-    ''' Checks run on every print, grid and pivot request. Date1 is replaced with today only after
-    ''' the span check, so the span is measured from the date the control held.
+    ''' Checks run on every print, grid and pivot request. Date1 is replaced with today after
+    ''' the span check, and the span is measured from today.
     ''' </summary>
     Private Function BefPrint() As Boolean
         JS_ErrorPro.Clear()
@@ -84,8 +84,8 @@ Public Class SM_rpt64Schd
             Return False
         End If
 
-        ' A span of more than 93 days is rejected, e.g. Date1 today and Date2 today + 94.
-        If DateDiff(DateInterval.Day, AP_PeriodDate1.Date1, AP_PeriodDate1.Date2) > 93 Then
+        ' A span of more than 93 days from today is rejected, e.g. Date2 today + 94.
+        If DateDiff(DateInterval.Day, Now.Date, AP_PeriodDate1.Date2) > 93 Then
             JS_Funs.JS_ShowAlert(Me, "Anh/Chị chỉ có thể in lịch giao hàng trong vòng 90 ngày, kể từ hôm nay.", "Thông báo . . .")
             Return False
         End If
@@ -233,6 +233,7 @@ Public Class SM_rpt64Schd
 
             If Not DataFR Is Nothing Then _Return = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
         Return _Return
