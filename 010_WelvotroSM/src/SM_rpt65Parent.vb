@@ -126,8 +126,8 @@ Public Class SM_rpt65Parent : Inherits Libs.JS_Form
         End With
         ParentData = New DataTable
 
-        ' RunSP swallows every exception and returns False, so a failed run just shows nothing,
-        ' with no message.
+        ' RunSP shows any exception in a message and returns False, so a failed run shows no
+        ' report or grid.
         If RunSP() = False Then Exit Sub
 
         Select Case iReturn
@@ -217,6 +217,7 @@ Public Class SM_rpt65Parent : Inherits Libs.JS_Form
             End With
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 
