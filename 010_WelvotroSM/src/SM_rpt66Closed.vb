@@ -113,8 +113,8 @@ Public Class SM_rpt66Closed
 #Region "Methods"
 
     ''' <summary>
-    ''' Returns True only when the procedure returned a table. Any exception leaves the result
-    ''' False, and Print then shows nothing.
+    ''' Returns True only when the procedure returned a table. Any exception is shown to the user
+    ''' and leaves the result False, and Print then shows no report.
     ''' </summary>
     Public Function RunSP() As Boolean
         Dim bReturn As Boolean = False
@@ -146,7 +146,7 @@ Public Class SM_rpt66Closed
 
             If Me.DataFR Is Nothing = False Then bReturn = True
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             RunSP = bReturn
         End Try
