@@ -119,7 +119,7 @@ Public Class SM_rpt67Implm
         End With
 
         ' RunSP fills the z<OutputName>_SM_tmp67Implm2 and _tmp67Implm3 tables that DynCol,
-        ' DataLoad and the pivot query read. On failure nothing is shown.
+        ' DataLoad and the pivot query read. On failure no report is shown.
         If RunSP() = False Then Exit Sub
 
         Select Case iReturn
@@ -166,7 +166,7 @@ Public Class SM_rpt67Implm
     End Sub
     Public Function RunSP() As Boolean
         RunSP = False
-        ' Any exception is swallowed and returns False, so Print stops without a message.
+        ' Any exception is reported to the user and returns False, so Print stops.
         Try
             With JS_Common.JS_SVR
                 .SqlCmdType = CommandType.StoredProcedure
@@ -192,6 +192,7 @@ Public Class SM_rpt67Implm
                 RunSP = .ExecNonTrans
             End With
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 #End Region
