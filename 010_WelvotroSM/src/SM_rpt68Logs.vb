@@ -97,8 +97,8 @@ Public Class SM_rpt68Logs
         End With
         'Chay cau lenh
         DataList = New DataTable
-        ' RunSP swallows every exception and returns False, so a failed query ends Print with no
-        ' message and leaves the previous grid data in place.
+        ' RunSP shows any exception to the user and returns False, so a failed query ends Print
+        ' and leaves the previous grid data in place.
         If Not RunSP() Then Exit Sub
 
         Select Case _iReturn
@@ -185,7 +185,7 @@ Public Class SM_rpt68Logs
             End With
             RunSP = True
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Function
