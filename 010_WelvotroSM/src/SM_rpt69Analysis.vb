@@ -33,15 +33,15 @@ Public Class SM_rpt69Analysis : Inherits Libs.JS_Form
             .OptionsBehavior.ReadOnly = True
 
             If AP_Shared.DefaultSM.IsOnlyQty Then
-                .Columns("BaseAmtBefVatSO").Visible = False
-                .Columns("BaseAmtBefVatSI").Visible = False
-                .Columns("CostAmt").Visible = False
-                .Columns("GrossAmt").Visible = False
+                If .Columns("BaseAmtBefVatSO") IsNot Nothing Then .Columns("BaseAmtBefVatSO").Visible = False
+                If .Columns("BaseAmtBefVatSI") IsNot Nothing Then .Columns("BaseAmtBefVatSI").Visible = False
+                If .Columns("CostAmt") IsNot Nothing Then .Columns("CostAmt").Visible = False
+                If .Columns("GrossAmt") IsNot Nothing Then .Columns("GrossAmt").Visible = False
             End If
 
             If AP_Shared.DefaultIM.IsOnlyQty Then
-                .Columns("CostAmt").Visible = False
-                .Columns("GrossAmt").Visible = False
+                If .Columns("CostAmt") IsNot Nothing Then .Columns("CostAmt").Visible = False
+                If .Columns("GrossAmt") IsNot Nothing Then .Columns("GrossAmt").Visible = False
             End If
         End With
 
@@ -146,7 +146,7 @@ Public Class SM_rpt69Analysis : Inherits Libs.JS_Form
     End Sub
 
     Public Function RunSP() As Boolean
-        ' Any exception is swallowed and gives False. An empty but non-Nothing table still counts
+        ' Any exception is shown to the user and gives False. An empty but non-Nothing table still counts
         ' as success.
         Dim isOK As Boolean = False
         Try
@@ -177,7 +177,7 @@ Public Class SM_rpt69Analysis : Inherits Libs.JS_Form
 
             If DataFR IsNot Nothing Then isOK = True
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
         Return isOK
