@@ -37,6 +37,8 @@ Public Class SM_rpt71Trial
         ' or more characters, @iSM is sent as 0 instead of a status.
         If AP_SMListed1.Text.Length >= 12 Then
             optSM.Value = 0
+        ElseIf optSM.Value = 0 Then
+            optSM.Value = 2
         End If
         ' Any selector that fails DataSave stops the run before ParaFR is filled or the procedure
         ' is called.
@@ -107,8 +109,8 @@ Public Class SM_rpt71Trial
 #End Region
 #Region "Bussiness Object"
     ''' <summary>
-    ''' Returns True only when ReturnDataTable gives a table. Any exception is caught and leaves it
-    ''' False, and Print then stops without showing a message.
+    ''' Returns True only when ReturnDataTable gives a table. Any exception is caught, its message is
+    ''' shown, and it leaves the result False, so Print then stops.
     ''' </summary>
     Public Function RunSP() As Boolean
         Dim mReturn As Boolean = False
@@ -134,7 +136,7 @@ Public Class SM_rpt71Trial
             If DataFR Is Nothing = False Then mReturn = True
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return mReturn
     End Function
