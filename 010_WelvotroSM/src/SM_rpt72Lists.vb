@@ -185,7 +185,7 @@ Public Class SM_rpt72Lists
     End Sub
 
     ''' <summary>
-    ''' Any exception is swallowed and returns False, so Print stops with no message.
+    ''' Any exception is shown to the user and returns False, so Print stops.
     ''' </summary>
     Public Function RunSP() As Boolean
 
@@ -215,6 +215,7 @@ Public Class SM_rpt72Lists
             End With
             If ListData Is Nothing = False Then RunSP = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 
