@@ -161,6 +161,7 @@ Public Class SM_rpt73Implm
             End With
             If RptData IsNot Nothing Then bReturn = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
         Return bReturn
