@@ -343,8 +343,8 @@ Public Class SM_rptViewPivot
         ' DataDetail is reset first, so if RunSP fails the grid is not fed the previous run's
         ' rows.
         DataDetail = New DataTable
-        ' RunSP returns False on any exception or a Nothing table. Print then stops without
-        ' showing anything.
+        ' RunSP returns False on any exception or a Nothing table. Print then stops; on an
+        ' exception RunSP has already shown its message.
         If RunSP() = False Then Return
         Select Case _iReturn
             Case 2
@@ -413,6 +413,7 @@ Public Class SM_rptViewPivot
                 nReturn = True
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return nReturn
     End Function
