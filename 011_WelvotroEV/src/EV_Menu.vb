@@ -10,6 +10,7 @@ Public Module EV_Menu
     Public Function EV_InvPrint(ByVal mnuAllow As JS_MenuAllow, ByVal gaMRowID As String, ByVal branchID As String) As Boolean
         If JS_Common.JS_SetupAP.iInvVatE = 1 Then
             Dim x As EV_prtInvoicePub : x = New EV_prtInvoicePub
+            Using x
             With x
                 .MenuAllow = mnuAllow
                 .GAMRowID = gaMRowID
@@ -18,6 +19,7 @@ Public Module EV_Menu
                 Else : Return False
                 End If
             End With
+            End Using
         Else
             Dim api = New EV_clsApiWS With {.BranchID = branchID}
             api.ApiLoad()
@@ -25,6 +27,7 @@ Public Module EV_Menu
             ' names goes to BKAV. An unmatched provider returns False without showing anything.
             If api.ApiGet()("ApiID").Contains("BKAV") Then
                 Dim x As EV_prtInvoiceBkav : x = New EV_prtInvoiceBkav
+                Using x
                 With x
                     .MenuAllow = mnuAllow
                     .GAMRowID = gaMRowID
@@ -33,8 +36,10 @@ Public Module EV_Menu
                     Else : Return False
                     End If
                 End With
+                End Using
             ElseIf api.ApiGet()("ApiID").Contains("HILO") Then
                 Dim x As EV_prtInvoiceHilo : x = New EV_prtInvoiceHilo
+                Using x
                 With x
                     .MenuAllow = mnuAllow
                     .GAMRowID = gaMRowID
@@ -43,6 +48,7 @@ Public Module EV_Menu
                     Else : Return False
                     End If
                 End With
+                End Using
             Else : Return False
             End If
 
@@ -138,6 +144,7 @@ Public Module EV_Menu
         With vForm
             .MenuAllow = allow
             .ShowDialog(JS_Common.JS_MainForm)
+            .Dispose()
         End With
 
         Dim vLogs As New JS_ParaFR
