@@ -23,9 +23,10 @@ Public Class EV_frmApiWS
     End Sub
 
     Private Sub ClickSave(sender As Object, e As EventArgs) Handles JS_ActionBar1.ClickSave
-        ' Moving focus ends the current edit, so the value being typed reaches ListBind before
-        ' saving.
+        ' Moving focus ends the edit of the box being left; the tax code box, which Edit focuses,
+        ' writes its own value. So the value being typed reaches ListBind before saving.
         txtTaxcode.Focus()
+        txtTaxcode.DataBindings("Text").WriteValue()
         If ApiWS.ApiSave() Then iStatus = CByte(1)
     End Sub
 
