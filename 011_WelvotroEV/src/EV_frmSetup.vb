@@ -155,7 +155,7 @@ Public Class EV_frmSetup
    Private Sub btnSign_Click(sender As Object, e As EventArgs) Handles btnSign.Click
       ' With no PIN, test signing does nothing and shows no message.
       If txtPinCode.Text.Equals("") Then Return
-      Dim ofd = New OpenFileDialog
+      Using ofd = New OpenFileDialog
       With ofd
          .Title = "Chọn file Pdf để ký thử"
          .Filter = "Pdf Files(*.Pdf)|*.Pdf"
@@ -164,9 +164,9 @@ Public Class EV_frmSetup
             If .FileName <> "" Then
                ' Khoi tao tham bien
                Dim PdfFile1 As String = .FileName
-               ' Replaces every ".pdf" match, ignoring case (count -1 means all matches). For
+               ' Replaces only the file's extension, keeping the folder. For
                ' example, "C:\Docs\inv.PDF" becomes "C:\Docs\inv_Signed.pdf".
-               Dim PdfFile2 As String = Replace(PdfFile1, ".pdf", "_Signed.pdf", 1, -1, CompareMethod.Text)
+               Dim PdfFile2 As String = IO.Path.Combine(IO.Path.GetDirectoryName(PdfFile1), IO.Path.GetFileNameWithoutExtension(PdfFile1) & "_Signed.pdf")
                '
                Dim js = New JS_DigitalSign
                With js
@@ -182,6 +182,7 @@ Public Class EV_frmSetup
             End If
          End If
       End With
+      End Using
    End Sub
 #End Region
 End Class
