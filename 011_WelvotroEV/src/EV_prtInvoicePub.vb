@@ -158,7 +158,7 @@ Public Class EV_prtInvoicePub
                     If .InvList.ConfirmDes(txtDesNoted.Text) Then
                         DialogResult = DialogResult.OK
                     Else
-                        Exit Sub
+                        GoTo Err_
                     End If
                 End With
 
@@ -167,6 +167,9 @@ Public Class EV_prtInvoicePub
         End Select
 
 Err_:
+        If Err.Number <> 0 Then
+            JS_PrintBar1.Msg = Err.Description
+        End If
         JS_PrintBar1.Enabled = True
     End Sub
 #End Region
