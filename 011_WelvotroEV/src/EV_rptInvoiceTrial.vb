@@ -147,8 +147,9 @@ Public Class EV_rptInvoiceTrial
             End With
             If DataDetail IsNot Nothing Then blnReturn = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
-        ' Any exception is swallowed and gives False. A table with no rows still counts as
+        ' Any exception is shown to the user and gives False. A table with no rows still counts as
         ' success.
         Return blnReturn
     End Function
