@@ -196,9 +196,10 @@ L0: If isOK = False Then
     List.DetailData.AcceptChanges()
     With List.DetailData
       For i As Integer = 0 To .Rows.Count - 1
-        .Rows(i).ClearErrors()
         If .Rows(i).HasErrors Then
           .Rows(i).RowError() = "Dòng này có Ô (Cell) bị báo lỗi"
+        Else
+          .Rows(i).ClearErrors()
         End If
       Next
       If .HasErrors Then isOK = False
@@ -263,7 +264,7 @@ L0: If isOK = False Then
 
   Private Sub JS_ActionBar1_ClickAdd(ByVal Sender As Object, ByVal e As EventArgs) Handles JS_ActionBar1.ClickAdd
     If BefSave(1) = False Then Exit Sub
-    ' If costing fails, the grid and the Save state are left as they were. Add is re-enabled and
+    ' If costing fails, the grid is left as it was, Save is disabled and the error is shown. Add is re-enabled and
     ' the wait form closed either way.
     On Error GoTo L0
     JS_WaitFormShow()
@@ -272,6 +273,10 @@ L0: If isOK = False Then
     ' Save is enabled only when costing produced at least one row.
     JS_ActionBar1.SaveEnable = IIf(List.DetailData.Rows.Count > 0, True, False)
 L0:
+    If Err.Number <> 0 Then
+      JS_ActionBar1.SaveEnable = False
+      JS_ActionBar1.MsgSet = "Kết chuyển CPSX không thành công: " & Err.Description
+    End If
     JS_ActionBar1.AddEnable = True
     JS_WaitFormClose()
   End Sub
@@ -336,6 +341,7 @@ L0:
       Try
         Dev.EntryPost(List.ListPosition)
       Catch ex As Exception
+        JS_ActionBar1.MsgSet = "Ghi sổ bút toán kết chuyển CPSX không thành công: " & ex.Message
       End Try
     End If
   End Sub
