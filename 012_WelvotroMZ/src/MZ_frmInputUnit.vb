@@ -626,6 +626,7 @@ Public Class MZ_frmInputUnit
             flpTools.HidePopup()
 L0:
             JS_WaitFormClose()
+            If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation)
         End If
 
 
@@ -645,13 +646,16 @@ L0:
 
             If .ShowDialog() = DialogResult.OK Then
                 Dim SelectedList = .SelectedList
+                dgvItem.CloseEditor()
+                dgvItem.ActiveFilter.Clear()
                 For i As Integer = 0 To SelectedList.Count - 1
                     ' Step 1 forces a new row even if the last row is blank. Setting ItemID then
                     ' fires CellValueChanged, which fills the item fields and may append one more
                     ' blank row.
                     ItemAddRow(1)
                     ' The row handle is used as a DataTable row index. That only holds while the
-                    ' grid is unsorted and unfiltered, which StatusChanged and ItemAddRow ensure.
+                    ' grid is unsorted and unfiltered, which StatusChanged and the cleared filter
+                    ' above ensure.
                     dgvItem.SetRowCellValue(List.ItemData.Rows.Count - 1, "ItemID", SelectedList(i))
                 Next
 
