@@ -96,7 +96,7 @@ Public Class MZ_frmJobDefault
             ' has a group, so the list keeps one empty row at its end.
             If dgvDetail.RowCount > 0 Then
                 If dgvDetail.FocusedRowHandle < dgvDetail.RowCount - 1 Then Exit Sub
-                If JS_Funs.JS_IsNull(dgvDetail.GetRowCellValue(dgvDetail.FocusedRowHandle, "ItemGrpID").Equals(""), "") Then Exit Sub
+                If JS_Funs.JS_IsNull(dgvDetail.GetRowCellValue(dgvDetail.FocusedRowHandle, "ItemGrpID"), "").Equals("") Then Exit Sub
             End If
         End If
         Dim dr As DataRow = ItemGrp.NewRow
