@@ -126,8 +126,8 @@ Finish:
             .SqlCmdType = CommandType.StoredProcedure
             .SqlText = "MZ_spNormCost_Run"
             .SqlParaClear()
-            ' Sends the form's BranchID property, not para.BranchID.
-            .SqlParaAdd("@BranchID", BranchID)
+            ' Sends the branch resolved in para.BranchID.
+            .SqlParaAdd("@BranchID", para.BranchID)
             .SqlParaAdd("@Date1", para.Date1)
             .SqlParaAdd("@Date2", para.Date2)
             .SqlParaAdd("@iData", para.iData)
