@@ -24,7 +24,7 @@ Public Class MZ_frmUnfinishedR
         Select Case iStatus
             Case 1, 2 'Nothing, Browse
                 Try
-                    Dim frm As New AP_ImportExcel
+                    Using frm As New AP_ImportExcel
                     With frm
                         ' The template name is the menu ID plus ".xlsx", e.g. menu "AB1" gives
                         ' "AB1.xlsx".
@@ -36,15 +36,18 @@ Public Class MZ_frmUnfinishedR
                                 List.ListLoad()
                                 dgcList.DataSource = List.ListData
                                 JS_ActionBar1.DataSource = List.ListData
-                            Catch
+                            Catch ex As Exception
+                                MessageBox.Show(ex.Message)
                             Finally
                                 ' The wait form closes even when reloading fails.
                                 JS_WaitFormClose()
                             End Try
                         End If
                     End With
-                Catch
+                    End Using
+                Catch ex As Exception
                     JS_WaitFormClose()
+                    MessageBox.Show(ex.Message)
                 End Try
 
             Case 3, 4, 5  'Insert , Edit, Delete
