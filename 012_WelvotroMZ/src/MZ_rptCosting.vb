@@ -162,6 +162,7 @@ Public Class MZ_rptCosting
             If DataDetail Is Nothing Then Return False
             RunSP = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 
