@@ -119,11 +119,12 @@ Public Class MZ_rptFullCard
                 DataDetail = .ReturnDataTable()
             End With
 
-            ' True only when the procedure call returns a table. Any exception is caught, so the
-            ' result stays False and the screen shows nothing.
+            ' True only when the procedure call returns a table. Any exception is caught and its
+            ' message shown, so the result stays False.
             If DataDetail IsNot Nothing Then RunSP = True
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 
