@@ -123,7 +123,7 @@ Public Class MZ_rptItemF
                 If DataDetail IsNot Nothing Then _Ok = True
             End With
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return _Ok
     End Function
