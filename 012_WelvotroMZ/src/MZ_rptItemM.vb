@@ -186,7 +186,7 @@ Public Class MZ_rptItemM
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return isReturn
     End Function
