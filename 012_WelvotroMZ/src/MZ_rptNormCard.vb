@@ -82,7 +82,7 @@ Public Class MZ_rptNormCard
         End With
         DataDetail = New DataTable
         ' RunSP returns False when the call throws or returns no table. The screen then stops here
-        ' and shows nothing, with no message.
+        ' and shows nothing; a thrown error is shown to the user as a message.
         If (RunSP() = False) Then
             Exit Sub
         End If
@@ -144,6 +144,7 @@ Public Class MZ_rptNormCard
                 _result = True
             End If
         Catch ex As Exception
+            XtraMessageBox.Show(ex.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return _result
     End Function
