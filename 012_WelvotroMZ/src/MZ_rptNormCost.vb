@@ -127,10 +127,10 @@ Public Class MZ_rptNormCost
                 .SqlParaAdd("@OutputName", JS_OutputName)
                 DataDetail = .ReturnDataTable()
             End With
-            ' Any exception is swallowed here, so a failed call just returns False and the user
-            ' sees nothing happen.
+            ' Any exception is reported to the user here, and a failed call returns False.
             If DataDetail IsNot Nothing Then RunSP = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 
