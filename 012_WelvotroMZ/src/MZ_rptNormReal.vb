@@ -164,11 +164,12 @@ Public Class MZ_rptNormReal
                 Me.DataDetail = .ReturnDataTable
 
             End With
-            ' Any exception is swallowed above, and the caller sees only False.
+            ' Any exception is shown to the user below, and the caller sees only False.
             If Not Me.DataDetail Is Nothing Then
                 RunSP = True
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 #End Region
