@@ -173,7 +173,7 @@ Public Class MZ_rptPeriodic
             End With
             If DataDetail IsNot Nothing Then _Return = True
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return _Return
     End Function
