@@ -71,8 +71,8 @@ Public Class MZ_rptRealCard
         End With
 
         DataDetail = New DataTable
-        ' The procedure runs for every mode, not just the grid, and any failure stops Print
-        ' without a message.
+        ' The procedure runs for every mode, not just the grid, and any failure stops Print; a
+        ' thrown error is shown first.
         If Not RunSP() Then Exit Sub
 
         Select Case _iReturn
@@ -155,6 +155,7 @@ Public Class MZ_rptRealCard
 
             If Not DataDetail Is Nothing Then RunSP = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 
