@@ -90,8 +90,7 @@ Public Class MZ_rptRealCost
             .iReturn = _iReturn
             .OptionText = AP_Branch1.TextSelected & AP_ItemGrpListed1.TextSelected & AP_ItemListed1.TextSelected & AP_ColorListed1.TextSelected & AP_SizeListed1.TextSelected
         End With : DataDetail = New DataTable
-        ' RunSP swallows every exception and returns False, so a failed call ends here with no
-        ' message.
+        ' RunSP shows the error of any exception and returns False, so a failed call ends here.
         If RunSP() = False Then Exit Sub
         Select Case _iReturn
             Case 2
@@ -147,7 +146,7 @@ Public Class MZ_rptRealCost
             End With
             If DataDetail IsNot Nothing Then blnReturn = True
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return blnReturn
     End Function
