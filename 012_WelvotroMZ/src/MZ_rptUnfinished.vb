@@ -158,10 +158,11 @@ Public Class MZ_rptUnfinished
                 .SqlParaAdd("@OutputName", JS_OutputName)
                 DataDetail = .ReturnDataTable
             End With
-            ' Errors are swallowed, so an exception and a missing table both come back as False
-            ' without a message.
+            ' An exception shows its message and comes back as False; a missing table comes back
+            ' as False without a message.
             If Not DataDetail Is Nothing Then RunSP = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
     End Function
