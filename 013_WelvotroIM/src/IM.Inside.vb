@@ -189,7 +189,7 @@ Partial Public Class IM_frmInside
     '17.Load
     Private Sub SB_Load()
         ' ErrorLoad is also reached on normal completion, so the wait form always closes. An error
-        ' skips the remaining steps without a message.
+        ' skips the remaining steps and shows its description.
         On Error GoTo ErrorLoad
         JS_Funs.JS_WaitFormShow()
         txtIRSID.Text = List.ItemSS_Get()
@@ -211,6 +211,7 @@ Partial Public Class IM_frmInside
 
 ErrorLoad:
         JS_Funs.JS_WaitFormClose()
+        If Err.Number <> 0 Then JS_ActionBar1.MsgSet = Err.Description
     End Sub
 
     '17.Load
@@ -359,7 +360,7 @@ ErrorLoad:
                 ' removed.
                 For I = 0 To slk.Count - 1
                     ItemRow()
-                    dgvItem.SetRowCellValue(List.ItemData.Rows.Count - 1, "ItemID", slk.Item(I))
+                    dgvItem.SetRowCellValue(dgvItem.GetRowHandle(List.ItemData.Rows.Count - 1), "ItemID", slk.Item(I))
                 Next
                 JS_Data.JS_DelRow(List.ItemData, "ItemID", "", 4)
             End If
@@ -458,14 +459,14 @@ ErrorLoad:
                 List.ItemData = .Data
                 List.ItemBind.DataSource = List.ItemData
                 dgcItem.DataSource = List.ItemBind
+                ' The mode values are written to every row once the dialog is accepted.
+                For I = 0 To dgvItem.RowCount - 1
+                    dgvItem.SetRowCellValue(I, "OffAcctID", slkIEmodeID.GetColumnValue("OffAcctID", ""))
+                    dgvItem.SetRowCellValue(I, "ProjID", slkIEmodeID.GetColumnValue("ProjID", ""))
+                    dgvItem.SetRowCellValue(I, "JobID", slkIEmodeID.GetColumnValue("JobID", ""))
+                    dgvItem.SetRowCellValue(I, "CostID", slkIEmodeID.GetColumnValue("CostID", ""))
+                Next
             End If
-            ' The mode values are written to every row whether or not the dialog was accepted.
-            For I = 0 To dgvItem.RowCount - 1
-                dgvItem.SetRowCellValue(I, "OffAcctID", slkIEmodeID.GetColumnValue("OffAcctID", ""))
-                dgvItem.SetRowCellValue(I, "ProjID", slkIEmodeID.GetColumnValue("ProjID", ""))
-                dgvItem.SetRowCellValue(I, "JobID", slkIEmodeID.GetColumnValue("JobID", ""))
-                dgvItem.SetRowCellValue(I, "CostID", slkIEmodeID.GetColumnValue("CostID", ""))
-            Next
 
         End With
         flpTools.Options.CloseOnOuterClick = True
