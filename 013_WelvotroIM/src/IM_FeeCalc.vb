@@ -8,6 +8,7 @@ Public Class IM_FeeCalc
     Sub CalcAmt(_DataRow As DataRow, _Column As String)
         ' IsCalculating stays True only while this row's fee columns are being written.
         IsCalculating = True
+        Try
         With _DataRow
             Select Case _Column
                 Case "FeeQty", "FeeUnit"
@@ -22,6 +23,8 @@ Public Class IM_FeeCalc
                     End If
             End Select
         End With
+        Finally
         IsCalculating = False
+        End Try
     End Sub
 End Class
