@@ -122,6 +122,7 @@ Public Module IM_Menu
             .MenuAllow = _MenuAllow
             ' ShowDialog blocks, so the log entry below is written after the dialog closes.
             .ShowDialog(JS_MainForm)
+            .Dispose()
         End With
         '-----------------------------------------------------------------------------------
         _ParaFR = New JS_ParaFR
