@@ -291,6 +291,7 @@ Public Class IM_clsAlter
             .MenuAllow.ParaFR.EntryID = nRowEdit("DocumentID")
             .MenuAllow.ParaFR.SessionID = SessionID
             .ShowDialog()
+            .Dispose()
         End With
     End Sub
     ''' <summary>
@@ -500,6 +501,7 @@ Public Class IM_clsAlter
                     .Msg = "Một số mặt hàng xuất kho theo YCNK/YCXK ngoài giới hạn cho phép (Quá ít hoặc Quá nhiều)." & vbCrLf & "Anh/Chị vui lòng kiểm tra lại nhé."
                     .Data = dtTemp
                     .ShowDialog()
+                    .Dispose()
                 End With
 
                 Return True
