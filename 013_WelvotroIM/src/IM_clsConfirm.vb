@@ -173,7 +173,7 @@ Public Class IM_clsConfirm
             ListPosition = Me.ListData.NewRow
             Call JS_FixNull(ListPosition)
         Else
-            ListPosition = Me.ListData.Rows(Me.ListBind.Position())
+            ListPosition = CType(Me.ListBind.Current, DataRowView).Row
             If ListPosition.RowState = DataRowState.Deleted OrElse ListPosition.RowState = DataRowState.Detached Then
                 Me.ListData.AcceptChanges()
                 Return ListPosition()
@@ -325,6 +325,7 @@ Public Class IM_clsConfirm
                             "Anh/Chị vui lòng kiểm tra lại nhé."
                     .Data = tbLimit
                     .ShowDialog()
+                    .Dispose()
                 End With
                 Return True
             Else
