@@ -619,6 +619,8 @@ Public Class IM_clsRequire
 					.SqlParaAdd("@TransID", Trans.TransID)
 					.SqlParaAdd("@IsLoad", 1)
 				End With
+			Case Else
+				Exit Sub
 		End Select
 
 		' Runs whichever command the Select Case prepared.
