@@ -180,9 +180,9 @@ Partial Public Class IM_frmAlter
                     .ItemName1 = Row.Item("ItemName1")
                     .UMID1 = Row.Item("UMID1")
                     .UMID2 = Row.Item("UMID2")
-                    ' Only a result of 0 (None) stops here. Any other result goes on to the
+                    ' Any result other than OK stops here. OK goes on to the
                     ' SelectedRow check.
-                    If .ShowDialog = 0 Then Exit Sub
+                    If .ShowDialog <> DialogResult.OK Then Exit Sub
                     Dim Ret = .SelectedRow
                     If Ret Is Nothing Then Exit Sub
                     Row.Item("LotID") = Ret.Item("LotID")
