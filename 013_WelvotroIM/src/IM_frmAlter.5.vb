@@ -19,7 +19,7 @@ Partial Public Class IM_frmAlter
 #End Region
 #Region "dgvExp - Event"
     Private Sub dgvExp_ShowingEditor(ByVal sender As Object, ByVal e As CancelEventArgs) Handles dgvExp.ShowingEditor
-        Dim oRow As DataRow = TryCast(sender, DataRow)
+        Dim oRow As DataRow = Me.dgvExp.GetDataRow(Me.dgvExp.FocusedRowHandle)
         If IsNothing(oRow) Then Return
         ' On rows with an identity or a lock, item, color and size cannot be edited, and
         ' quantities cannot be edited for scale items.
