@@ -100,8 +100,13 @@ Partial Public Class IM_frmAlter
         ' typed.
         If iStatus > 1 Then Exit Sub
         If Not (tabList.SelectedTabPage Is pageDoc) Then Exit Sub
-        btnAutoID.Enabled = CBool(iStatus = 1)
+        btnAutoID.Enabled = CBool(iStatus = 1) AndAlso CBool(cmbBranchID.GetColumnValue("IsEdit", 0))
         DetailLoad(False)
+    End Sub
+    Private Sub cmbBranchID_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbBranchID.TextChanged
+        ' The branch is bound after MRowID, so on moving to a document of another branch its
+        ' IsEdit is read again here.
+        If iStatus = 1 Then btnAutoID.Enabled = CBool(cmbBranchID.GetColumnValue("IsEdit", 0))
     End Sub
     Private Sub tabList_SelectedPageChanged(sender As Object, e As DevExpress.XtraTab.TabPageChangedEventArgs) Handles tabList.SelectedPageChanged
         Select Case tabList.SelectedTabPage.Name
