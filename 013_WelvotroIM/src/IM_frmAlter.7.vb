@@ -249,6 +249,8 @@ Partial Public Class IM_frmAlter
         On Error GoTo lblError
 
         JS_Funs.JS_WaitFormShow()
+        Dim _oldIRID As String = txtIRID.Text
+        Dim _oldISID As String = txtISID.Text
 
         'Load the bang sp
         If IsImp Then
@@ -295,7 +297,13 @@ Partial Public Class IM_frmAlter
         dgcImp.DataSource = List.ItemImp
 
 lblError:
+        Dim _errMsg As String = If(Err.Number <> 0, Err.Description, "")
         JS_Funs.JS_WaitFormClose()
+        If Not _errMsg.Equals("") Then
+            txtIRID.Text = _oldIRID
+            txtISID.Text = _oldISID
+            MsgBox(_errMsg, MsgBoxStyle.Critical)
+        End If
     End Sub
 
     Private Sub tabEntry_CustomHeaderButtonClick(sender As Object, e As CustomHeaderButtonEventArgs) Handles tabEntry.CustomHeaderButtonClick
@@ -626,10 +634,10 @@ lblError:
         Else
             JS_Funs.JS_WaitFormClose()
             Try
-                ' Any exception from posting is discarded here.
+                ' Any exception from posting is shown to the user here.
                 Dev.EntryPost(List.ListPosition)
             Catch ex As Exception
-
+                MsgBox(ex.Message, MsgBoxStyle.Critical)
             End Try
         End If
 
