@@ -95,13 +95,13 @@ Public Class IM_frmChecking
 
             ListBind.DataSource = ListData
 
-            ' RunSP is true only when the procedure returns a table; errors are swallowed, leaving
-            ' the grid as it was.
+            ' RunSP is true only when the procedure returns a table; errors are shown to the user,
+            ' leaving the grid as it was.
             If Not (ListData Is Nothing) Then
                 RunSP = True
             End If
         Catch ex As Exception
-
+            JS_ShowAlert(Me, ex.Message, "Thông báo . . .")
         End Try
     End Function
 End Class
