@@ -499,7 +499,7 @@ ErrCalc:
         ' replaced.
         If iStatus > 1 Then Exit Sub
         If tabList.SelectedTabPage IsNot pageDoc Then Exit Sub
-        btnAutoID.Enabled = (iStatus = 1)
+        btnAutoID.Enabled = (iStatus = 1) AndAlso cmbBranchID.GetColumnValue("IsEdit", 0)
         DetailLoad(False)
     End Sub
 
@@ -554,6 +554,7 @@ ErrCalc:
     End Sub
 
     Private Sub cmbBranchID_TextChanged(sender As Object, e As EventArgs) Handles cmbBranchID.TextChanged
+        If iStatus = 1 Then btnAutoID.Enabled = cmbBranchID.GetColumnValue("IsEdit", 0)
         If iStatus <= 1 Then Exit Sub
         List.ItemData.Rows.Clear()
     End Sub
