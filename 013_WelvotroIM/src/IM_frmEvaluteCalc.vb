@@ -204,7 +204,7 @@ Public Class IM_frmEvaluteCalc
         blnIsValid = blnIsValid Or js_ErrorValidate(cmbStoreID, "")
         If blnIsValid Then Return False
         With List
-            .DocumentDate = cldDocumentDate.DateTime
+            .DocumentDate = New Date(cldDocumentDate.DateTime.Year, cldDocumentDate.DateTime.Month, cldDocumentDate.DateTime.Day, cldEntryTime.Time.Hour, cldEntryTime.Time.Minute, 0)
             .StoreID = cmbStoreID.Text
         End With
 
