@@ -17,10 +17,10 @@ Partial Public Class IM_frmInside
         If Not slkIEmodeID.Text.Equals("") Then
             For Each oRow As DataRow In List.ItemData.Rows
                 With oRow
-                    ' Here JobID is always overwritten, even with a blank value. The other loaders
-                    ' keep the loaded JobID when the mode has none.
+                    ' JobID is replaced only when the mode defines one. Like the other loaders,
+                    ' this keeps the loaded JobID when the mode has none.
                     .Item("ProjID") = slkIEmodeID.GetColumnValue("ProjID", "")
-                    .Item("JobID") = slkIEmodeID.GetColumnValue("JobID", "")
+                    If Not slkIEmodeID.GetColumnValue("JobID", "").Equals("") Then .Item("JobID") = slkIEmodeID.GetColumnValue("JobID", "")
                     .Item("CostID") = slkIEmodeID.GetColumnValue("CostID", "")
                     ' The offset account is replaced only when the mode defines one. A blank mode
                     ' value keeps the account loaded with the line.
@@ -139,7 +139,7 @@ Partial Public Class IM_frmInside
         Try
             Dev.EntryPost(List.ListPosition())
         Catch ex As System.Exception
-
+            System.Windows.Forms.MessageBox.Show(ex.Message)
         End Try
 
     End Sub
