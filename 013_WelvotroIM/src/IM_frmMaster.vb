@@ -190,10 +190,10 @@ Public Class IM_frmMaster
     Private Sub DataBind()
         ' Every header field binds to List.ListBind, so the fields follow the current row of the
         ' list grid.
+        cmbBranchID.DataBindings.Add(New Binding("Text", List.ListBind, "BranchID", True))
         txtMRowID.DataBindings.Add(New Binding("Text", List.ListBind, "MRowID", True))
         txtMasterID.DataBindings.Add(New Binding("Text", List.ListBind, "MasterID", True))
         cldMasterDate.DataBindings.Add(New Binding("DateTime", List.ListBind, "MasterDate", True))
-        cmbBranchID.DataBindings.Add(New Binding("Text", List.ListBind, "BranchID", True))
         txtMemo1.DataBindings.Add(New Binding("Text", List.ListBind, "Memo1", True))
         txtMemo2.DataBindings.Add(New Binding("Text", List.ListBind, "Memo2", True))
         prgIM.DataBindings.Add(New Binding("EditValue", List.ListBind, "ProgrIM", True))
@@ -402,7 +402,7 @@ EndDo:
         dgvItem.UpdateTotalSummary()
         If dgvItem.RowCount > 0 Then
             If dgvItem.FocusedRowHandle < dgvItem.RowCount - 1 Then Exit Sub
-            If JS_Funs.JS_IsNull(dgvItem.GetRowCellValue(dgvItem.FocusedRowHandle, "ItemID").Equals(""), "") Then Exit Sub
+            If JS_Funs.JS_IsNull(dgvItem.GetRowCellValue(dgvItem.FocusedRowHandle, "ItemID"), "").Equals("") Then Exit Sub
         End If
         ItemNew()
     End Sub
@@ -456,7 +456,7 @@ EndDo:
             Case "ItemID"
                 Dim _searchx = TryCast(dgvItem.Columns(e.Column.Name).ColumnEdit, JS_SearchX)
                 If _searchx Is Nothing Then GoTo ExitDo
-                Dim _RowOfCell As Object = _searchx.GetRowByKeyValue(CStr(dgvItem.GetRowCellValue(e.RowHandle, e.Column.Name)))
+                Dim _RowOfCell As Object = _searchx.GetRowByKeyValue(CStr(JS_Funs.JS_IsNull(dgvItem.GetRowCellValue(e.RowHandle, e.Column.Name), "")))
                 If _RowOfCell Is Nothing Then GoTo ExitDo
 
                 With _Row
@@ -586,7 +586,7 @@ ExitDo:
     Private Sub txtMRowID_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles txtMRowID.TextChanged
         If iStatus > 1 Then Exit Sub
         If tabList.SelectedTabPage IsNot pageDoc Then Exit Sub
-        btnAutoID.Enabled = Me.iStatus = 1
+        btnAutoID.Enabled = Me.iStatus = 1 AndAlso CBool(cmbBranchID.GetColumnValue("IsEdit", 0))
         DetailLoad(False)
     End Sub
     Private Sub tabList_SelectedPageChanged(ByVal sender As Object, ByVal e As DevExpress.XtraTab.TabPageChangedEventArgs) Handles tabList.SelectedPageChanged
@@ -629,7 +629,8 @@ ExitDo:
 
     Private Sub btnAutoID_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnAutoID.Click
         If iStatus = 1 Then
-            With New AP_frmReID
+            Using _ReID As New AP_frmReID
+            With _ReID
                 .TransID = MenuAllow.MenuID
                 .TransName = Me.Text
                 .MRowID = txtMRowID.Text
@@ -646,6 +647,7 @@ ExitDo:
                     txtMasterID.Text = .EntryID2
                 End If
             End With
+            End Using
         Else
             If Not BefSave(1) Then Exit Sub
             SetAutoID(True)
@@ -960,7 +962,9 @@ ExitDo:
 
             tabDetail.SelectedTabPage = pageP
 EndDo:
+            Dim _ErrMsg As String = If(Err.Number <> 0, Err.Description, "")
             JS_Funs.JS_WaitFormClose()
+            If _ErrMsg <> "" Then XtraMessageBox.Show(_ErrMsg)
         End If
         flpTools.Options.CloseOnOuterClick = True
     End Sub
@@ -968,7 +972,8 @@ EndDo:
         If Not BefSave(1) Then Exit Sub
 
         flpTools.Options.CloseOnOuterClick = False
-        With New AP_frmItemMulti
+        Using _Multi As New AP_frmItemMulti
+        With _Multi
             .List.ListID = "CLI"
             .List.FilterID = "CLI"
             .List.MenuID = "CLI"
@@ -987,6 +992,7 @@ EndDo:
                 JS_Data.JS_DelRow(List.ItemData, "ItemID", "", 4)
             End If
         End With
+        End Using
         flpTools.Options.CloseOnOuterClick = True
     End Sub
 #End Region
