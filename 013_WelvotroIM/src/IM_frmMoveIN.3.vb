@@ -286,7 +286,7 @@ L0:
             Case "QtyUM1", "QtyUM2", "QtyUM3"
                 ' CalcAmt and CalcQty may themselves change these cells; while IsCalculating is
                 ' set the nested event does nothing, and L1 clears the flag afterwards.
-                If CalcIM.IsCalculating Then GoTo L1
+                If CalcIM.IsCalculating Then Exit Sub
                 If dr.Item("IsScale") Then
                     CalcIM.CalcAmt(dr, e.Column.Name)
                 Else
@@ -294,11 +294,11 @@ L0:
                 End If
                 dgbItem.UpdateSummary()
             Case "CostUM1", "CostUM2", "CostAmt"
-                If CalcIM.IsCalculating Then GoTo L1
+                If CalcIM.IsCalculating Then Exit Sub
                 CalcIM.CalcQty(dr, e.Column.Name)
                 dgbItem.UpdateSummary()
         End Select
-' Reached on success, on the guard above and through On Error, so an exception in the calculation
+' Reached on success and through On Error, so an exception in the calculation
 ' can never leave IsCalculating stuck on.
 L1:
         CalcIM.IsCalculating = False
