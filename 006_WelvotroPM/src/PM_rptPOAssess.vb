@@ -113,7 +113,7 @@ Public Class PM_rptPOAssess
 
         ' Cleared first so a failed call cannot leave the previous result in place.
         DataDetail = New DataTable
-        ' A failed call exits silently, with no message and the grid unchanged.
+        ' A failed call exits with the grid unchanged.
         If RunSP() = False Then Exit Sub
 
         Select Case _iReturn
@@ -177,10 +177,11 @@ Public Class PM_rptPOAssess
                 DataDetail = .ReturnDataTable()
             End With
 
-            ' True whenever a table came back, even one with zero rows. Any exception is swallowed
+            ' True whenever a table came back, even one with zero rows. Any exception is shown
             ' and gives False.
             If DataDetail Is Nothing = False Then _return = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return _return
     End Function

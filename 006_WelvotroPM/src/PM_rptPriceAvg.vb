@@ -102,6 +102,7 @@ Public Class PM_rptPriceAvg
             End With
             Return DataDetail IsNot Nothing
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         End Try
     End Function
