@@ -877,4 +877,16 @@ Public Class PMTests
         End Using
         Assert.Single(screen.MdiParent.MdiChildren.OfType(Of Welvotro.PM.PM_frmReceive)())
     End Sub
+
+    ' The PO schedule (PM84) runs from today, so it refuses an end more than 93 days from today, whatever later start is typed.
+    <Fact>
+    Public Sub POSchedule_RefusesAnEndPast93DaysFromToday()
+        Dim screen = Session.Open("PM84")
+        Dim period = Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(screen, "AP_PeriodDate1")
+        period.Date1 = Today.AddDays(30)
+        period.Date2 = Today.AddDays(110)
+        Session.Press(screen, "btnGrid")
+        Assert.Equal(Today.AddDays(30), period.Date1)
+        Assert.Null(Session.Find(Of DevExpress.XtraGrid.GridControl)(screen, "dgcGrid").DataSource)
+    End Sub
 End Class
