@@ -166,7 +166,7 @@ Public Class DM_rptAPCompared
 
         'Thuc hien view, report, print 
         DataList = New DataTable
-        ' Nothing is shown when the procedure fails or returns no table, and no message is given.
+        ' Nothing is shown when the procedure fails or returns no table; RunSP shows any exception message.
         If RunSP() = False Then Exit Sub
         Select Case iReturn
             Case 2 'Đưa dữ liệu vào lưới
@@ -204,7 +204,7 @@ Public Class DM_rptAPCompared
 
 #Region "RunSP"
     ''' <summary>
-    ''' Returns True only when a table came back; any exception is swallowed and gives False.
+    ''' Returns True only when a table came back; any exception is shown to the user and gives False.
     ''' </summary>
     Public Function RunSP() As Boolean
         Dim bRes As Boolean = False
@@ -230,6 +230,7 @@ Public Class DM_rptAPCompared
                 If Not DataList Is Nothing Then bRes = True
             End With
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return bRes
     End Function

@@ -139,8 +139,8 @@ Public Class DM_rptAPDue
         End With
         '- Truy vấn
         DataDetail = New DataTable
-        ' RunSP catches every error and returns False, so a failed query leaves the screen
-        ' unchanged without a message.
+        ' RunSP catches every error, shows its message and returns False, so a failed query leaves
+        ' the screen unchanged.
         If RunSP() = False Then Exit Sub
         '- Hiển thị kết quả
         Select Case _iReturn
@@ -198,6 +198,7 @@ Public Class DM_rptAPDue
             ' Success means only that a table came back. An empty table still counts as success.
             If DataDetail IsNot Nothing Then RunSP = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 

@@ -199,8 +199,8 @@ Public Class DM_rptARCompared
     End Sub
     'Store Procedure
     Public Function RunSP() As Boolean
-        ' Returns True only when a table comes back. Any exception leaves it False, so Print stops
-        ' with no message.
+        ' Returns True only when a table comes back. Any exception is shown to the user and leaves
+        ' it False, so Print stops.
         RunSP = False
 
         Try
@@ -232,7 +232,7 @@ Public Class DM_rptARCompared
             End With
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 
