@@ -123,7 +123,7 @@ Public Class DM_frmDebtInter : Inherits JS_Form
     Private Sub JS_ActionBar1_ClickUndo(Sender As Object, e As EventArgs) Handles JS_ActionBar1.ClickUndo
         Select Case iStatus
             Case Enums.vbStatus.AddNew
-                If List.ListCount >= 1 Then
+                If List.ListCount > 1 Then
                     iStatus = Enums.vbStatus.Browse
                 Else
                     iStatus = Enums.vbStatus.Exit

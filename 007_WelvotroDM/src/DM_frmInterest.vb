@@ -374,7 +374,7 @@ Public Class DM_frmInterest
     Private Sub JS_ActionBar1_ClickUndo(ByVal Sender As Object, ByVal e As System.EventArgs) Handles JS_ActionBar1.ClickUndo
         Select Case iStatus
             Case 2
-                If List.ListCount >= 1 Then iStatus = 1 Else iStatus = 0
+                If List.ListCount > 1 Then iStatus = 1 Else iStatus = 0
                 ' Removes the unsaved new row at the action bar's current position.
                 List.ListBind.RemoveAt(JS_ActionBar1.Position)
                 List.ListData.AcceptChanges()
