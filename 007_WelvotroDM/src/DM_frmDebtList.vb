@@ -335,6 +335,7 @@ Public Class DM_frmDebtList
             ' The child form gets a clone, so the "R" suffix does not change this form's MenuID.
             .MenuAllow.MenuID = .MenuAllow.MenuID & "R"
             .ShowDialog()
+            .Dispose()
         End With
     End Sub
 

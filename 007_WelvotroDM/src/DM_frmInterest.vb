@@ -290,7 +290,7 @@ Public Class DM_frmInterest
                 dgvDetail.SetFocusedValue(.Remark)
                 lRow(dgvDetail.FocusedColumn.Name) = .Remark
             End If
-
+            .Dispose()
         End With
     End Sub
     Private Sub JS_ActionBar1_ClickAdd(ByVal Sender As Object, ByVal e As System.EventArgs) Handles JS_ActionBar1.ClickAdd

@@ -104,6 +104,7 @@ Public Class DM_rptARCompared
             .ShowDialog()
             ' Reload so signers added or changed in the dialog appear.
             cmbSigner.ReLoad()
+            .Dispose()
         End With
     End Sub
     Private Sub JS_PrintBar1_ClickGrid(ByVal sender As Object, ByVal e As System.EventArgs) Handles JS_PrintBar1.ClickGrid
