@@ -187,7 +187,7 @@ Public Class DM_rpt30Appro
         ' Only double clicks on data rows open a ledger. Group rows have negative handles.
         If e.Clicks <= 1 Or e.RowHandle < 0 Then Exit Sub
 
-        Select Case e.Column.Name
+        Select Case e.Column.FieldName
             Case "AccountID", "ObjectID"
                 With ParaFR
                     .iReturn = 2

@@ -209,7 +209,7 @@ Public Class DM_rptAPAged
         ' Only double-clicks on data rows continue. Negative handles, such as group rows, are
         ' skipped.
         If e.Clicks > 1 And e.RowHandle >= 0 Then
-            Select Case e.Column.Name
+            Select Case e.Column.FieldName
                 Case "AccountID", "ObjectID"
                     ' ParaFR is shared with Print. These writes replace the account and object
                     ' that Print will set again on its next run.

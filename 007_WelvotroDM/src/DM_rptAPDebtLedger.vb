@@ -291,7 +291,7 @@ Public Class DM_rptAPDebtLedger
         If e.Clicks <= 1 Then Exit Sub
         If e.RowHandle < 0 Then Exit Sub
 
-        Select Case e.Column.Name
+        Select Case e.Column.FieldName
             Case "DebtAcctID", "DebtObjID"
                 ' EntryID is cleared so the ledger is not narrowed to one document. This changes
                 ' the form's own ParaFR, and the next Print refills it.
@@ -314,7 +314,7 @@ Public Class DM_rptAPDebtLedger
         If e.Clicks <= 1 Then Exit Sub
         If e.RowHandle < 0 Then Exit Sub
 
-        Select Case e.Column.Name
+        Select Case e.Column.FieldName
             ' The offset result set names these columns AcctID and ObjectID, where grid 1 uses
             ' DebtAcctID and DebtObjID.
             Case "AcctID", "ObjectID"

@@ -258,7 +258,7 @@ Public Class DM_rptAPDue
         ' rows.
         If e.Clicks > 1 AndAlso Not e.RowHandle < 0 Then
             If e.Clicks > 1 AndAlso Not e.RowHandle < 0 Then
-                Select Case e.Column.Name
+                Select Case e.Column.FieldName
                     Case "AccountID", "ObjectID"
                         ' This overwrites the shared ParaFR fields. Print assigns AccountID and
                         ' ObjectID again from the filters before its next query.

@@ -236,7 +236,7 @@ Public Class DM_rptAPschd
         If e.RowHandle < 0 Then Exit Sub
         '.................................................
         Dim Row As DataRow
-        Select Case e.Column.Name
+        Select Case e.Column.FieldName
             Case "PrmDate"
                 Row = dgbGrid.GetDataRow(e.RowHandle)
                 '.................................................

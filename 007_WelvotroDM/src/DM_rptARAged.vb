@@ -196,7 +196,7 @@ Public Class DM_rptARAged : Inherits JS_Form
         ' Only double-clicks open a ledger; negative handles are group or filter rows.
         If e.Clicks <= 1 Then : Exit Sub : End If
         If e.RowHandle < 0 Then : Exit Sub : End If
-        Select Case e.Column.Name
+        Select Case e.Column.FieldName
             Case "AccountID", "ObjectID"
                 ' Print rewrites iReturn, ObjectID and AccountID before the next run, but EntryID
                 ' keeps whatever was set here.

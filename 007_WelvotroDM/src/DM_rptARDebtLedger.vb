@@ -293,7 +293,7 @@ Public Class DM_rptARDebtLedger
         If e.Clicks <= 1 Then Exit Sub
         ' Negative handles are group or header rows, which have no cell values to open.
         If e.RowHandle < 0 Then Exit Sub
-        Select Case e.Column.Name
+        Select Case e.Column.FieldName
             Case "DebtAcctID", "DebtObjID"
                 ' Clearing EntryID opens the ledger for the whole account and customer. Print sets
                 ' these ParaFR fields again from the controls, so the next run is not affected.
@@ -318,7 +318,7 @@ Public Class DM_rptARDebtLedger
     Private Sub dgbGrid2_RowCellClick(sender As Object, e As RowCellClickEventArgs) Handles dgbGrid2.RowCellClick
         If e.Clicks <= 1 Then Exit Sub
         If e.RowHandle < 0 Then Exit Sub
-        Select Case e.Column.Name
+        Select Case e.Column.FieldName
             Case "AcctID", "ObjectID"
                 ParaFR.iReturn = 2
                 ParaFR.EntryID = ""

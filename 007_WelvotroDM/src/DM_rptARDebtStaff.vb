@@ -200,7 +200,7 @@ Public Class DM_rptARDebtStaff
         ' Negative row handles are not data rows (group rows, for example), so they have no
         ' ObjectID, AccountID or RefID to read.
         If CType(e, DevExpress.XtraGrid.Views.Grid.RowClickEventArgs).RowHandle < 0 Then Exit Sub
-        Select Case e.Column.Name
+        Select Case e.Column.FieldName
             Case "AccountID", "ObjectID"
                 ParaFR.iReturn = 2
                 ParaFR.EntryID = ""

@@ -254,9 +254,9 @@ Public Class DM_rptARDebtTrial
         If e.Clicks > 1 Then
             ' Negative handles are group or special rows, which have no cell values.
             If e.RowHandle >= 0 Then
-                ' This matches the column Name, not the FieldName, so renamed columns stop the
-                ' drill-down.
-                Select Case e.Column.Name
+                ' This matches the column FieldName, not the Name, so auto-created columns still
+                ' drill down.
+                Select Case e.Column.FieldName
                     Case "AccountID", "ObjectID"
                         ' Drill-down overwrites ParaFR filters; Print sets them again before each
                         ' run.

@@ -209,7 +209,7 @@ Public Class DM_rptARDue
         ' Double-clicks on group rows have negative handles and are ignored.
         If e.Clicks > 1 AndAlso e.RowHandle >= 0 Then
             If e.Clicks > 1 AndAlso e.RowHandle >= 0 Then
-                Select Case e.Column.Name
+                Select Case e.Column.FieldName
                     Case "AccountID", "ObjectID"
                         ' ParaFR is changed in place here; Print refills ObjectID and AccountID
                         ' before each run.

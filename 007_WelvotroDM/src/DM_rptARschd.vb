@@ -230,8 +230,8 @@ Public Class DM_rptARschd
         ' A double-click on a data row only. Group rows have negative handles and are skipped.
         If e.Clicks > 1 Then
             If e.RowHandle >= 0 Then
-                ' Option Compare Text makes this column-name match case-insensitive.
-                Select Case e.Column.Name
+                ' Option Compare Text makes this field-name match case-insensitive.
+                Select Case e.Column.FieldName
                     Case "PrmDate"
                         Dim iDtr As DataRow = dgbGrid.GetDataRow(e.RowHandle)
                         With New DM_frmDebtPrm
