@@ -141,6 +141,11 @@ Public Class DM_frmClean
         JS_ActionBar1.SaveEnable = False
     End Sub
 
+    Private Sub Header_TextChanged(sender As Object, e As EventArgs) Handles cmbBranchID.TextChanged, cldDocumentDate.TextChanged, cmbDebtAcctID.TextChanged, slkObjectID.TextChanged, cmbiData.TextChanged, nudBaseBal.TextChanged
+        ' A header change makes the loaded rows stale, so Save waits for a new load.
+        JS_ActionBar1.SaveEnable = False
+    End Sub
+
     Private Sub slkObjectID_EditValueChanged(sender As Object, e As EventArgs) Handles slkObjectID.EditValueChanged
         txtObjectName.Text = slkObjectID.GetColumnValue("ObjectName1", "")
     End Sub
