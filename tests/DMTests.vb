@@ -165,6 +165,30 @@ Public Class DMTests
         Assert.Equal(0, eva.DetailData.Rows.Count)
     End Sub
 
+    ' DZA: rows computed at 26,000 can't be saved once the rate is changed to 27,000; Save waits for a new computation.
+    <Fact>
+    Public Sub RevaluationChangedAfterComputingIsNotSaved()
+        Clear()
+        Document(40)
+        Exec("INSERT IGNORE INTO CL_tblForgList (ForgID, ForgName, FixedRate) VALUES ('USD', 'Đô la', 25000)")
+        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('413T7', 'Chênh lệch tỷ giá thử', 4)")
+        JS_dtAcct = Nothing : JS_dtOrgl = Nothing
+        Dim accounts As New Welvotro.CL.CL_cmbAccountList ' fills JS_dtAcct again, as the first account box of a session does
+        Dim screen = Session.Open("DZA")
+        Session.Enter(screen, "cmbDebtAcctID", "131T7")
+        Session.Enter(screen, "cmbOrglID", "USD")
+        Session.Enter(screen, "nudOrglRate", 26000D)
+        Session.Enter(screen, "cmbiData", "1")
+        Session.Enter(screen, "cmbOffAcctID", "413T7")
+        Session.Enter(screen, "txtMemo1", "T7 đánh giá")
+        Session.Press(screen, "btnAdd")
+        Dim save = Session.Find(Of Button)(screen, "btnSave")
+        Assert.True(save.Enabled)
+        Session.Enter(screen, "nudOrglRate", 27000D)
+        Assert.False(save.Enabled)
+        screen.Close()
+    End Sub
+
     ' The debt check (DZT) lists a line that carries a document on another account than the document's.
     <Fact>
     Public Sub CheckingListsALineOnAnotherAccount()
