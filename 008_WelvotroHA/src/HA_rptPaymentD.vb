@@ -84,6 +84,7 @@ Public Class HA_rptPaymentD
             End With
             Return DataDetail IsNot Nothing
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, Me.Text)
             Return False
         End Try
     End Function
