@@ -230,6 +230,7 @@ Public Class SM_clsInvoice
             .MenuAllow.ParaFR.SessionID = SessionID
 
             .ShowDialog()
+            .Dispose()
         End With
     End Sub
 
