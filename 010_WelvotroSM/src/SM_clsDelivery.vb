@@ -470,6 +470,7 @@ Public Class SM_clsDelivery
                     .MenuAllow.ParaFR.IsChecked = CBool(dr("IsNoneVat"))
                     .MenuAllow.ParaFR.SessionID = SessionID
                     .ShowDialog()
+                    .Dispose()
                 End With
 
             Case "ST"
@@ -480,6 +481,7 @@ Public Class SM_clsDelivery
                     .MenuAllow.ParaFR.EntryID = CStr(dr("DocumentID"))
                     .MenuAllow.ParaFR.SessionID = SessionID
                     .ShowDialog()
+                    .Dispose()
                 End With
         End Select
     End Sub

@@ -265,6 +265,7 @@ Public Class SM_clsMaster
             .MenuAllow.ParaFR.EntryID = dr("MasterID")
             .MenuAllow.ParaFR.SessionID = Me.SessionID
             .ShowDialog()
+            .Dispose()
         End With
 
     End Sub

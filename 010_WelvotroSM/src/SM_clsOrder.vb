@@ -424,6 +424,7 @@ Public Class SM_clsOrder
             ' The voucher is passed the same SessionID the items were staged under.
             .MenuAllow.ParaFR.SessionID = SessionID
             .ShowDialog()
+            .Dispose()
         End With
     End Sub
     Public Sub ListCalcMP()

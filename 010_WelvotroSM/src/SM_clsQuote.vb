@@ -293,6 +293,7 @@ Public Class SM_clsQuote
             .MenuAllow.ParaFR.EntryID = oRow("QuoteID")
             .MenuAllow.ParaFR.SessionID = SessionID
             .ShowDialog()
+            .Dispose()
         End With
     End Sub
 
