@@ -431,7 +431,7 @@ Public Class SM_clsQuote
             Dim oTable As DataTable = .ReturnDataTable
             ' Any returned row is an item whose selling price is outside the allowed range. The
             ' rows are shown, and False lets the caller stop.
-            If oTable.Rows.Count > 0 Then
+            If Not oTable Is Nothing AndAlso oTable.Rows.Count > 0 Then
                 Dim frm As New AP.AP_frmShowData
                 With frm
                     .GridID = "SPRE"
