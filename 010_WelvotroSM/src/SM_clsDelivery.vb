@@ -627,7 +627,7 @@ Public Class SM_clsDelivery
             .SqlParaAdd("@OrglID", dr.Item("OrglID"))
 
             Dim dt As DataTable = .ReturnDataTable
-            If dt.Rows.Count <= 0 Then Return True '...no Error
+            If dt Is Nothing OrElse dt.Rows.Count <= 0 Then Return True '...no Error
             '...show grid error
             Dim fShow As New AP_frmShowData
             With fShow

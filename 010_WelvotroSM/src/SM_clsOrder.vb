@@ -560,7 +560,7 @@ Public Class SM_clsOrder
             .SqlParaAdd("@OrglID", dr("OrglID"))
             Dim dt = .ReturnDataTable
             ' An empty result means every price is inside the range.
-            If (dt.Rows.Count <= 0) Then
+            If (dt Is Nothing OrElse dt.Rows.Count <= 0) Then
                 Return True
             End If
             With New AP_frmShowData
