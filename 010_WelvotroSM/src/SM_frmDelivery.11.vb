@@ -173,6 +173,9 @@ L0:
 
             If .ShowDialog <> DialogResult.OK Then
             Else
+                ' A filter typed in the filter row is cleared first, so that the last row is the
+                ' appended one.
+                dgvItem.ActiveFilter.Clear()
                 With .SelectedList
                     Dim iCount As Integer = .Count - 1
                     For i As Integer = 0 To iCount

@@ -769,6 +769,9 @@ L001:
         End With
 
         If jM.ShowDialog = DialogResult.OK Then
+            ' A filter typed in the filter row is cleared first, so that the last row is the
+            ' appended one.
+            dgvItem.ActiveFilter.Clear()
             With jM.SelectedList
                 For i As Integer = 0 To .Count - 1
                     ItemAddRow(1)

@@ -305,6 +305,9 @@ L0:
             .List.ListID = "CLI" : .List.FilterID = "CLI"
             .List.MenuID = "CLI" : .List.Except = "(IsLocked=0) AND (iItem NOT IN (3,4,5))"
             If .ShowDialog = DialogResult.OK Then
+                ' A filter typed in the filter row is cleared first, so that the last row is the
+                ' appended one.
+                dgbItem.ActiveFilter.Clear()
                 Dim iCount As Integer = .SelectedList.Count - 1
                 For i As Integer = 0 To iCount
                     ItemAddRow(1)
