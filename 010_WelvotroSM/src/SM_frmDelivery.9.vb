@@ -291,7 +291,7 @@ Partial Public Class SM_frmDelivery
             .RefDate = cldDocumentDate.DateTime
             .Memo1 = txtMemo1.Text
             .IsBal = False
-            If .ShowDialog Then
+            If .ShowDialog = DialogResult.OK Then
                 Dim iRow As DataRow = .SelectedRow
                 ' Confirming with no row selected leaves the debt fields unchanged.
                 If iRow Is Nothing Then Exit Sub
