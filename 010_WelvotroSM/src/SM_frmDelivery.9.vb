@@ -53,13 +53,13 @@ Partial Public Class SM_frmDelivery
         If iStatus <= 1 Then Exit Sub
         If cmbPaymentID.Text.Equals("") Then Exit Sub
         ' D1 adds DebtDayValue days, e.g. 10 Mar + 30 = 9 Apr. D2 uses that day of the document's
-        ' month, e.g. 25 gives 25 Mar, so the value must be a valid day in that month. D3 defers
+        ' month, e.g. 25 gives 25 Mar, and a day past the month's end gives its last day. D3 defers
         ' to JS_Date2. Any other code makes the due date the document date.
         Select Case cmbPaymentID.GetColumnValue("DebtDayCode")
             Case "D1"
                 cldDebtDate.DateTime = cldDocumentDate.DateTime.AddDays(cmbPaymentID.GetColumnValue("DebtDayValue", 0))
             Case "D2"
-                cldDebtDate.DateTime = New Date(cldDocumentDate.DateTime.Year, cldDocumentDate.DateTime.Month, cmbPaymentID.GetColumnValue("DebtDayValue"))
+                cldDebtDate.DateTime = New Date(cldDocumentDate.DateTime.Year, cldDocumentDate.DateTime.Month, System.Math.Min(CInt(cmbPaymentID.GetColumnValue("DebtDayValue")), Date.DaysInMonth(cldDocumentDate.DateTime.Year, cldDocumentDate.DateTime.Month)))
             Case "D3"
                 cldDebtDate.DateTime = JS_Funs.JS_Date2(cldDocumentDate.DateTime)
             Case Else
