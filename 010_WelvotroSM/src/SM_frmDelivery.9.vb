@@ -122,6 +122,7 @@ Partial Public Class SM_frmDelivery
                 .EntryID1 = txtDocumentID.Text
                 .IsAuto = List.Trans.IsAuto
                 If .ShowDialog = DialogResult.OK Then txtDocumentID.Text = .EntryID2
+                .Dispose()
             End With
         Else
             If Not BefSave(1) Then Exit Sub

@@ -575,6 +575,7 @@ L0:
                 .EntryID1 = txtMasterID.Text
                 .IsAuto = List.Trans.IsAuto
                 If .ShowDialog = Windows.Forms.DialogResult.OK Then txtMasterID.Text = .EntryID2
+                .Dispose()
             End With
         Else
             If Not BefSave(1) Then Exit Sub
@@ -876,6 +877,7 @@ L0:
                 List.SessionID = .SessionID
                 SO_Load()
             End If
+            .Dispose()
         End With
         flpTools.Options.CloseOnOuterClick = True
     End Sub

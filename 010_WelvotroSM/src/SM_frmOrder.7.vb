@@ -216,6 +216,7 @@ Partial Public Class SM_frmOrder
                 If .ShowDialog = Windows.Forms.DialogResult.OK Then
                     txtOrderID.Text = .EntryID2
                 End If
+                .Dispose()
             End With
         Else
             If BefSave(1) = False Then Exit Sub

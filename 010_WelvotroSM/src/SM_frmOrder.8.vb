@@ -271,6 +271,7 @@ Finish:
                 Next
             End If
         End With
+        FrmDis.Dispose()
         flpTools.HidePopup()
 Finish:
         flpTools.Options.CloseOnOuterClick = True
@@ -367,6 +368,7 @@ L0:
             End If
         End With
         flpTools.Options.CloseOnOuterClick = True : If FrmSO.DialogResult = DialogResult.OK Then SQ_Load()
+        FrmSO.Dispose()
     End Sub
     Private Sub txtSOID_ButtonClick(ByVal sender As Object, ByVal e As ButtonPressedEventArgs) Handles txtSOID.ButtonClick
         If Not BefSave(1) Then : Exit Sub : End If
@@ -379,6 +381,7 @@ L0:
             End If
         End With
         flpTools.Options.CloseOnOuterClick = True : If FrmSO.DialogResult = DialogResult.OK Then SO_Load()
+        FrmSO.Dispose()
     End Sub
 
     Private Sub SQ_Load()
