@@ -1096,4 +1096,47 @@ Public Class SMTests
             Exec("DELETE FROM DM_tblObjectLimit WHERE ObjectID = '" & Customer & "'")
         End Try
     End Sub
+
+    ' A note whose invoice date lies in another month than its date is refused while the same-month rule holds (IsMonSVI off).
+    <Fact>
+    Public Sub Delivery_InvoiceDateInAnotherMonthIsRefused()
+        Clear()
+        Dim setup = Welvotro.AP.AP_Shared.SetupSM, kept = setup.IsMonSVI
+        setup.IsMonSVI = False
+        Try
+            Dim screen = NewNote("SI")
+            Line(screen, "dgvItem", "ItemID", Item)
+            Session.Find(Of GridView)(screen, "dgvAcct").SetRowCellValue(0, "OffAcctID", "632T7")
+            Session.Find(Of GridView)(screen, "dgvAcct").SetRowCellValue(0, "DisAcctID", "521T7")
+            Line(screen, "dgvItem", "QtyUM", 2D, "UnitUM", 100D)
+            Session.Enter(screen, "cldInvDate", Session.Find(Of JS_DateEdit)(screen, "cldDocumentDate").DateTime.AddMonths(-1))
+            Save(screen)
+        Finally
+            setup.IsMonSVI = kept
+        End Try
+        Assert.Empty(Rows("SELECT MRowID FROM GA_tblEntry WHERE ObjectID = '" & Customer & "'"))
+    End Sub
+
+    ' The commission base per item (SM_ComGet) adds the lines' quantities and amounts as they are: two lines of 1.5 for 150.4
+    ' give 3 for 300.8.
+    <Fact>
+    Public Sub ComGet_AddsTheLinesQuantitiesAndAmountsUnrounded()
+        Dim items As New DataTable, com As New DataTable
+        For Each c In {"ItemID", "UMID1", "UMID2"}
+            items.Columns.Add(c, GetType(String))
+            com.Columns.Add(c, GetType(String))
+        Next
+        com.Columns.Add("ReceiverID", GetType(String))
+        For Each c In {"QtyUM1", "QtyUM2", "BaseAmtBefVat"}
+            items.Columns.Add(c, GetType(Decimal))
+        Next
+        For Each c In {"QtyUM1", "QtyUM2", "BaseAmt", "UnitCom1", "UnitCom2", "PerCom", "ComAmt"}
+            com.Columns.Add(c, GetType(Decimal))
+        Next
+        items.Rows.Add(Item, "CAI", "CAI", 1.5D, 1.5D, 150.4D)
+        items.Rows.Add(Item, "CAI", "CAI", 1.5D, 1.5D, 150.4D)
+        Dim calc As New Welvotro.SM.SM_ComGet With {.iCom = 1, .ItemData = items, .ComData = com}
+        calc.ComGet()
+        Assert.Equal({Item & " 3 3 300.8"}, com.Rows.Cast(Of DataRow).Select(Function(r) r("ItemID") & " " & CDec(r("QtyUM1")).ToString("0.##") & " " & CDec(r("QtyUM2")).ToString("0.##") & " " & CDec(r("BaseAmt")).ToString("0.##")).ToArray())
+    End Sub
 End Class
