@@ -128,8 +128,8 @@ Public Class SM_rpt59Analysis
     End Sub
 
     ''' <summary>
-    ''' Any exception is caught and gives False, as does a Nothing table. On failure DataFR keeps
-    ''' its earlier table.
+    ''' Any exception is shown to the user and gives False, as does a Nothing table. On failure
+    ''' DataFR keeps its earlier table.
     ''' </summary>
     Function RunSP() As Boolean
         RunSP = False
@@ -165,7 +165,7 @@ Public Class SM_rpt59Analysis
                 RunSP = True
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
     Private Sub Me_Load(sender As Object, e As EventArgs) Handles MyBase.Load
