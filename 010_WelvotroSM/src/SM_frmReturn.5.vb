@@ -101,7 +101,7 @@ Partial Public Class SM_frmReturn
                     .ItemName1 = _row("ItemName1")
                     .UMID1 = _row("UMID1")
                     .UMID2 = _row("UMID2")
-                    If .ShowDialog Then
+                    If .ShowDialog = Windows.Forms.DialogResult.OK Then
                         Dim _dr As DataRow = .SelectedRow
                         If _dr Is Nothing Then Exit Sub
                         _row("LotID") = _dr("LotID")
