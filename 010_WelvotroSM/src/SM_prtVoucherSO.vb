@@ -81,6 +81,7 @@ Public Class SM_prtVoucherSO
 
             cmbSigner.ReLoad()
         End With
+        FR.Dispose()
     End Sub
 
     Private Sub JS_PrintBar1_ClickPrint(sender As Object, e As EventArgs) Handles JS_PrintBar1.ClickPrint
