@@ -86,13 +86,17 @@ Partial Public Class SM_frmReturn
                     ' Only selected matrices become discount lines.
                     If CBool(Not r!Selected) Then Continue For
                     _R05 = ItemNew()
-                    ' Assumes ItemNew appends to ItemData, so the last index is the new row's
-                    ' handle for SetRowCellValue below.
-                    _iRow0 = List.ItemData.Rows.Count - 1
+                    ' The grid row handle of the new line is looked up; if the line is not shown
+                    ' in the grid, the item is set on the row directly.
+                    _iRow0 = dgvItem.GetRowHandle(List.ItemData.Rows.IndexOf(_R05))
                     ' The matrix discount goes in as a negative base amount, e.g. a BaseAmtDis of
                     ' 50 gives a line with BaseAmt -50 labelled C03.
                     With _R05
-                        dgvItem.SetRowCellValue(_iRow0, "ItemID", r!ItemID)
+                        If _iRow0 >= 0 Then
+                            dgvItem.SetRowCellValue(_iRow0, "ItemID", r!ItemID)
+                        Else
+                            !ItemID = r!ItemID
+                        End If
                         !BaseAmt = -1 * r!BaseAmtDis
                         !Remark2 = r!MatrixID
                         !Label = "C03"
