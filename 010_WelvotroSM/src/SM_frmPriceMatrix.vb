@@ -866,6 +866,9 @@ jp:
             If .ShowDialog() = DialogResult.OK Then
                 Dim Item As List(Of String) = .SelectedList
                 ' Dong 1
+                ' A filter typed in the filter row is cleared first, so that the last row is the
+                ' appended one.
+                dgvItem.ActiveFilter.Clear()
                 For ii As Integer = 0 To Item.Count - 1
                     Me.ItemAddRow(1)
                     Me.dgvItem.SetRowCellValue(List.ItemData.Rows.Count - 1, "ItemID", Item(ii))

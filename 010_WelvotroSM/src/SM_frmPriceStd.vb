@@ -571,12 +571,16 @@ EndF:
             .List.Except = "(IsLocked=0) AND (iItem NOT IN (3,4,5))"
             If .ShowDialog() = DialogResult.OK Then
                 Dim XStr As List(Of String) = .SelectedList
+                ' A filter typed in the filter row is cleared first, so that the last row is the
+                ' appended one.
+                dgvItem.ActiveFilter.Clear()
                 For r As Int32 = 0 To XStr.Count - 1
                     ' Step 1 appends a line even when the focused row is not the last one, or
                     ' still has no ItemID.
                     ItemAdd(1)
                     ' This treats the data row index as a row handle. That holds only while the
-                    ' grid is unsorted and unfiltered, which StatusChanged and GridItem ensure.
+                    ' grid is unsorted and unfiltered: StatusChanged turns sorting off while
+                    ' editing, and the filter is cleared above.
                     ' Setting ItemID also fires CellValueChanged, which can append another blank
                     ' line.
                     dgvItem.SetRowCellValue(List.ItemData.Rows.Count - 1, "ItemID", XStr(r))
