@@ -90,6 +90,29 @@ Public Class SMTests
         Assert.Equal(Item & " 90 120", Cell(reopened, "dgvItem", "ItemID") & " " & Cell(reopened, "dgvItem", "UnitMin") & " " & Cell(reopened, "dgvItem", "UnitMax"))
     End Sub
 
+    ' A selling cost voucher whose period overlaps an earlier voucher of the same commission policy is refused, also when it
+    ' starts before the earlier one.
+    <Fact>
+    Public Sub ResultCom_RefusesAPeriodOverlappingAnEarlierVoucherOfThePolicy()
+        Clear()
+        NoteAccounts()
+        Stage("T7S11", Item, 4D, 100D)
+        SaveNote("T7S11", "")
+        Exec("INSERT INTO SM_tblMatrixCom (MRowID, MatrixID, CalcID, Date1, Date2, Memo1, iApp) VALUES ('T7MC2', 'T7C-3', 'C04', CURDATE(), CURDATE(), 'T7 hoa hồng', 3)")
+        Exec("INSERT INTO SM_tblMatrixComItem (MRowID, ReceiverID, ItemID, SaleValue, SaleCom) VALUES ('T7MC2', '" & Staff & "', '" & Item & "', 400, 5)")
+        Exec("INSERT INTO SM_tblResultCom (MRowID, DocumentID, DocumentDate, Memo1, MComID, BranchID, Date1, Date2) VALUES ('T7RC', 'T7RC-1', CURDATE(), 'T7 đã tính', 'T7MC2', '" & JS_BranchID & "', CURDATE() - INTERVAL 1 DAY, CURDATE() + INTERVAL 1 DAY)")
+        Dim screen = Session.Open("SRC")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "cmbMatrixID", "T7C-3")
+        Session.Enter(screen, "cldDate1", Today.AddDays(-3))
+        Session.Enter(screen, "cmbDebtAcctID", "131T7")
+        Session.Enter(screen, "cmbExpAcctID", "641T7")
+        Tools(screen)
+        Session.Press(screen, "btnCalc")
+        Save(screen)
+        Assert.Equal({"T7RC"}, Rows("SELECT MRowID FROM SM_tblResultCom WHERE MComID = 'T7MC2'"))
+    End Sub
+
     <Fact>
     Public Sub PriceStd_SavesTheItemsPriceAndItComesBackOnReopenAndPrints()
         Clear()
