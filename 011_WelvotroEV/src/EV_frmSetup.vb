@@ -73,8 +73,10 @@ Public Class EV_frmSetup
       ' Kiểm tra trước khi lưu
       If Not BefSave() Then Return
       ' Moving focus validates the control being left. Under the default OnValidation mode, that
-      ' pushes its pending text into ListBind before saving.
+      ' pushes its pending text into ListBind before saving; the signer box, if it is the one
+      ' being typed in, writes its own.
       txtSigner.Focus()
+      txtSigner.DataBindings("Text").WriteValue()
       ' Lưu dữ liệu
       If Setup.ListSave Then
          ' Reloading after a successful save puts iStatus back to 1, which also re-enables test
