@@ -568,6 +568,8 @@ Add:
             .List.MenuID = "CLI"
             .List.Except = "((IsLocked=0) AND (iItem IN (7,8)))"
             If .ShowDialog() = Windows.Forms.DialogResult.OK Then
+                dgvItem.CloseEditor()
+                dgvItem.ActiveFilter.Clear()
                 For Each Str As String In .SelectedList
                     ItemAddRow(1)
                     ' Uses the table's last index as the grid row handle, which assumes the grid
