@@ -600,6 +600,7 @@ Add:
                 flpTools.HidePopup()
 Err:
                 JS_WaitFormClose()
+                If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation)
             End If
         End With
         flpTools.Options.CloseOnOuterClick = True
