@@ -628,6 +628,7 @@ L0:
             JS_WaitFormClose()
             If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation)
         End If
+        Import.Dispose()
 
 
         flpTools.Options.CloseOnOuterClick = True

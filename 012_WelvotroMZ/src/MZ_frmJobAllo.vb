@@ -198,6 +198,7 @@ Public Class MZ_frmJobAllo
             If List.ItemImp() Then ItemData()
             JS_Funs.JS_WaitFormClose()
         End If
+        frm.Dispose()
     End Sub
 
     Private Sub btnAuto_MenuItemClick(sender As Object, e As EventArgs) Handles btnAuto.MenuItemClick

@@ -602,6 +602,7 @@ Err:
                 JS_WaitFormClose()
                 If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation)
             End If
+            .Dispose()
         End With
         flpTools.Options.CloseOnOuterClick = True
     End Sub
