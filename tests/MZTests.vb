@@ -243,6 +243,48 @@ Public Class MZTests
         Assert.Equal({"68"}, Rows("SELECT CONCAT(ROUND(CostAmt), '') FROM IM_tblEntryItem WHERE RowID = 'T9ZN1'"))
     End Sub
 
+    ' MZ91 from its menu on a set of several branches: the branch typed on the screen, CN02, is the one costed; its 4 units J9Z
+    ' turned out cost 4 * (10 + 5 + 2) at MZ12's norm.
+    <Fact>
+    Public Sub NormCost_CostsTheBranchTypedOnTheScreen()
+        Clear()
+        Exec("INSERT INTO MZ_tblInputUnit (MRowID, PeriodID, Memo1) VALUES ('T9ZU', '2026/08', 'T9Z')")
+        Exec("INSERT INTO MZ_tblInputUnitItem (MRowID, ItemID, CostAmt1, CostAmt2, CostAmt7) VALUES ('T9ZU', '" & Product & "', 10, 5, 2)")
+        Exec("REPLACE INTO GA_tblEntry (MRowID, DocumentDate, TransID, BranchID) VALUES ('T9ZB', '2026-08-10', 'II', 'CN02')")
+        Exec("REPLACE INTO IM_tblEntryItem (RowID, MRowID, ItemID, JobID, QtyUM1, IsInput) VALUES ('T9ZB1', 'T9ZB', '" & Product & "', 'J9Z', 4, 1)")
+        Dim multi = Welvotro.AP.AP_Shared.SetupAD.IsMultiBranch
+        Welvotro.AP.AP_Shared.SetupAD.IsMultiBranch = True
+        Dim failed As Exception = Nothing
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   Dim f = Application.OpenForms.OfType(Of MZ_frmNormCost).FirstOrDefault(Function(x) x.Modal)
+                                   If f Is Nothing Then Return
+                                   timer.Stop()
+                                   Try
+                                       Dim dates = Session.Find(Of Object)(f, "AP_PeriodDate1")
+                                       CallByName(dates, "Date1", CallType.Let, #8/1/2026#)
+                                       CallByName(dates, "Date2", CallType.Let, #8/31/2026#)
+                                       Session.Find(Of Welvotro.AP.AP_ucBranch)(f, "AP_Branch1").Text = "CN02"
+                                       Session.Press(Session.Find(Of Control)(f, "JS_PrintBar1"), "btnPrint")
+                                   Catch ex As Exception
+                                       failed = ex
+                                   End Try
+                                   f.DialogResult = DialogResult.Cancel
+                               End Sub
+        Try
+            timer.Start()
+            If Not Application.OpenForms.OfType(Of frmMain).Any() Then Call New frmMain().Show()
+            Welvotro.AP.AP_Menu.MenuMdi(New JS_MenuAllow With {.MenuID = "MZ91"})
+        Finally
+            timer.Dispose()
+            Welvotro.AP.AP_Shared.SetupAD.IsMultiBranch = multi
+            Exec("DELETE FROM IM_tblEntryItem WHERE MRowID = 'T9ZB'")
+            Exec("DELETE FROM GA_tblEntry WHERE MRowID = 'T9ZB'")
+        End Try
+        If failed IsNot Nothing Then Throw failed
+        Assert.Equal({"CN02 40 20 8"}, Rows("SELECT CONCAT(BranchID, ' ', ROUND(CostAmt1), ' ', ROUND(CostAmt2), ' ', ROUND(CostAmt7)) FROM MZ_tblNormCost WHERE ItemID = '" & Product & "' AND Date2 = '2026-08-31'"))
+    End Sub
+
     ' MZ93: J9Z's 700 of materials in the period go to 1541 by a general entry that the save writes; a second calculation finds
     ' nothing left to carry for J9Z.
     <Fact>
