@@ -204,9 +204,8 @@ Partial Public Class SM_frmReturn : Inherits Libs.JS_Form
                 ' against 1 February gives 1 and is flagged, while 1 and 31 January give 0.
                 If SetupSM.IsMonSVI = False AndAlso chkIsNoneVat.Checked = False AndAlso DateDiff(DateInterval.Month, cldDocumentDate.DateTime, cldInvDate.DateTime) <> 0 Then
                     JS_ErrorPro.SetError(cldInvDate, "Ngày chứng từ và Ngày hóa đơn phải cùng tháng.")
-                End If
 
-                If ListErrors() Then
+                ElseIf ListErrors() Then
 
                 ElseIf Not IsCheckDetail() Then
 
