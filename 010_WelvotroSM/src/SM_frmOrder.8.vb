@@ -256,11 +256,15 @@ Finish:
                 For Each dr2 As DataRow In FrmDis.DataC03.Rows
                     If Not dr2.Item("Selected") Then Continue For
                     Dim drNew As DataRow = ItemNew()
-                    ' This assumes ItemNew appends, so the new row is the last one; ItemID goes
-                    ' through the grid while the other fields are set on the row directly.
-                    iRow = List.ItemData.Rows.Count - 1
+                    ' The grid row handle of the new line is looked up; if the line is not shown in
+                    ' the grid, the item is set on the row directly.
+                    iRow = dgbItem.GetRowHandle(List.ItemData.Rows.IndexOf(drNew))
                     With drNew
-                        dgbItem.SetRowCellValue(iRow, "ItemID", dr2.Item("ItemID"))
+                        If iRow >= 0 Then
+                            dgbItem.SetRowCellValue(iRow, "ItemID", dr2.Item("ItemID"))
+                        Else
+                            .Item("ItemID") = dr2.Item("ItemID")
+                        End If
                         ' The discount becomes a negative amount line, e.g. a BaseAmtDis of 50,000
                         ' gives BaseAmt -50,000, and the source matrix is kept in Remark2.
                         .Item("BaseAmt") = -1 * dr2.Item("BaseAmtDis")
