@@ -181,8 +181,7 @@ Public Class BM_frmPurchase
 
         With List.DetailData
             For i As Integer = 0 To .Rows.Count - 1
-                .Rows(i).ClearErrors()
-                If .Rows(i).HasErrors Then .Rows(i).RowError = "Dòng này có Ô (Cell) bị báo lỗi"
+                If .Rows(i).HasErrors Then .Rows(i).RowError = "Dòng này có Ô (Cell) bị báo lỗi" Else .Rows(i).ClearErrors()
             Next
             If .HasErrors Then bHasError = False
         End With

@@ -201,9 +201,10 @@ L0: If isOK = False Then
         List.DetailData.AcceptChanges()
         With List.DetailData
             For i As Integer = 0 To .Rows.Count - 1
-                .Rows(i).ClearErrors()
                 If .Rows(i).HasErrors Then
                     .Rows(i).RowError() = "Dòng này có Ô (Cell) bị báo lỗi"
+                Else
+                    .Rows(i).ClearErrors()
                 End If
             Next
             If .HasErrors Then isOK = False
