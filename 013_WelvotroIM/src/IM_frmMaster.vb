@@ -983,10 +983,9 @@ EndDo:
                 Dim _List = .SelectedList
                 For I As Integer = 0 To _List.Count - 1
                     ItemNew()
-                    ' Each pick is set on the row at the last table index, which assumes grid row
-                    ' handles equal table indexes. Setting ItemID fills the item fields through
-                    ' CellValueChanged.
-                    dgvItem.SetRowCellValue(List.ItemData.Rows.Count - 1, "ItemID", _List(I))
+                    ' Each pick is set on the row at the last table index, through its grid row
+                    ' handle. Setting ItemID fills the item fields through CellValueChanged.
+                    dgvItem.SetRowCellValue(dgvItem.GetRowHandle(List.ItemData.Rows.Count - 1), "ItemID", _List(I))
                 Next
 
                 JS_Data.JS_DelRow(List.ItemData, "ItemID", "", 4)

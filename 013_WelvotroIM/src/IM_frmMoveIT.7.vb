@@ -115,7 +115,7 @@ Partial Public Class IM_frmMoveIT
                     ItemNew()
                     ' Sets the ItemID on the last row, the one ItemNew has just added for this
                     ' selection.
-                    dgvItem.SetRowCellValue(List.ItemData.Rows.Count - 1, "ItemID", SelectedList(i))
+                    dgvItem.SetRowCellValue(dgvItem.GetRowHandle(List.ItemData.Rows.Count - 1), "ItemID", SelectedList(i))
                 Next
                 JS_DelRow(List.ItemData, "ItemID", "", 4)
             End If

@@ -33,7 +33,7 @@ Partial Public Class IM_frmMoveIX
                 ItemNew()
                 ' Writes into the last row of ItemData, so each selected ID lands in the newest
                 ' row.
-                dgvItem.SetRowCellValue(List.ItemData.Rows.Count() - 1, "ItemID", oItem(i))
+                dgvItem.SetRowCellValue(dgvItem.GetRowHandle(List.ItemData.Rows.Count() - 1), "ItemID", oItem(i))
             Next
             Call JS_DelRow(List.ItemData, "ItemID", "", 4)
         End If

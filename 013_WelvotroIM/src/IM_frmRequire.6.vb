@@ -88,9 +88,10 @@ L0:
                 With .SelectedList
                     For i = 0 To .Count - 1
                         ' ItemNew appends a row, and the new item ID is written through the grid
-                        ' at the last data index so the grid's cell-change handling runs for it.
+                        ' at the handle of the last data index so the grid's cell-change handling
+                        ' runs for it.
                         ItemNew()
-                        dgvItem.SetRowCellValue(List.ItemData.Rows.Count - 1, "ItemID", .Item(i))
+                        dgvItem.SetRowCellValue(dgvItem.GetRowHandle(List.ItemData.Rows.Count - 1), "ItemID", .Item(i))
                     Next
                 End With
 

@@ -862,7 +862,7 @@ Public Class IM_frmSafetyStock
                 Dim ItemIDs = .SelectedList
                 For i As Integer = 0 To ItemIDs.Count - 1
                     Me.ItemAddRow(1)
-                    dgvItem.SetRowCellValue(List.ItemData.Rows.Count - 1, "ItemID", ItemIDs(i))
+                    dgvItem.SetRowCellValue(dgvItem.GetRowHandle(List.ItemData.Rows.Count - 1), "ItemID", ItemIDs(i))
                 Next
                 JS_Data.JS_DelRow(List.ItemData, "ItemID", "", 4)
             End If
