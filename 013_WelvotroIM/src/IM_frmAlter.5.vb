@@ -185,7 +185,7 @@ Partial Public Class IM_frmAlter
                     ' CByte throws if the iData text is not a whole number from 0 to 255.
                     .List.BranchID = Me.cmbBranchID.Text : .List.iData = CByte(Me.cmbiData.Text) : .List.ItemID = CStr(oRow.Item("ItemID"))
                     .ItemName1 = CStr(oRow.Item("ItemName1")) : .UMID1 = CStr(oRow.Item("UMID1")) : .UMID2 = CStr(oRow.Item("UMID2"))
-                    If .ShowDialog Then
+                    If .ShowDialog = DialogResult.OK Then
                         Dim oSave As DataRow = .SelectedRow
                         If IsNothing(oSave) Then Exit Sub
                         oRow.Item("LotID") = oSave.Item("LotID") : oRow.Item("LotNo") = oSave.Item("LotNo") : Me.dgvImp.SetFocusedCell()

@@ -395,7 +395,7 @@ Public Class IM_frmConfirm
                 .UMID1 = Row("UMID1")
                 .UMID2 = Row("UMID2")
 
-                If .ShowDialog() Then
+                If .ShowDialog() = DialogResult.OK Then
                     Dim RowX As DataRow = .SelectedRow
                     If RowX Is Nothing Then Exit Sub
 

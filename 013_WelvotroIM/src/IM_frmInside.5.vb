@@ -158,7 +158,7 @@ Partial Public Class IM_frmInside
                         .UMID1 = da("UMID1")
                         .UMID2 = da("UMID2")
 
-                        If .ShowDialog Then
+                        If .ShowDialog = DialogResult.OK Then
                             Dim dr As DataRow
                             dr = .SelectedRow
                             If dr Is Nothing Then Exit Sub

@@ -204,7 +204,7 @@ L0:
                     .ItemName1 = row.Item("ItemName1")
                     .UMID1 = row.Item("UMID1")
                     .UMID2 = row.Item("UMID2")
-                    If .ShowDialog = 0 Then Exit Sub
+                    If .ShowDialog <> DialogResult.OK Then Exit Sub
                     Dim dr As DataRow = .SelectedRow
                     If dr Is Nothing Then Exit Sub
                     row.Item("LotID") = dr.Item("LotID")

@@ -101,7 +101,7 @@ Partial Public Class IM_frmMoveIX
                     .ItemName1 = R.Item("ItemName1")
                     .UMID1 = R.Item("UMID1")
                     .UMID2 = R.Item("UMID2")
-                    If .ShowDialog Then
+                    If .ShowDialog = DialogResult.OK Then
                         Dim o As DataRow
                         o = .SelectedRow()
                         If o Is Nothing Then Exit Sub

@@ -92,7 +92,7 @@ UnEntry:
                     .ItemName1 = dr.Item("ItemName1")
                     .UMID1 = dr.Item("UMID1")
                     .UMID2 = dr.Item("UMID2")
-                    If .ShowDialog = 0 Then Exit Sub
+                    If .ShowDialog <> DialogResult.OK Then Exit Sub
                     Dim drPara As DataRow = .SelectedRow
                     If drPara Is Nothing Then Exit Sub
                     dr.Item("LotID") = drPara.Item("LotID")
