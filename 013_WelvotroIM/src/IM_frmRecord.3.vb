@@ -303,9 +303,14 @@ UnEntry:
         ' Reloads only while browsing, so edits in progress are not overwritten.
         If iStatus > 1 Then Exit Sub
         If tabList.SelectedTabPage IsNot pageDoc Then Exit Sub
-        ' Renumbering is offered only while browsing an existing record.
-        btnAutoID.Enabled = iStatus = 1
+        ' Renumbering is offered only while browsing an existing record of a branch that allows it.
+        btnAutoID.Enabled = iStatus = 1 AndAlso cmbBranchID.GetColumnValue("IsEdit", 0)
         DetailLoad(False)
+    End Sub
+    Private Sub cmbBranchID_TextChanged(sender As Object, e As EventArgs) Handles cmbBranchID.TextChanged
+        ' The branch is bound after MRowID, so on moving to a document of another branch its
+        ' IsEdit is read again here.
+        If iStatus = 1 Then btnAutoID.Enabled = cmbBranchID.GetColumnValue("IsEdit", 0)
     End Sub
 
 #End Region

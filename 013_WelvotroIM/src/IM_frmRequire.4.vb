@@ -500,11 +500,16 @@ L0:
 
     Private Sub txtMRowID_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtMRowID.TextChanged
         ' Details reload only in view or list mode on the document tab. btnAutoID is enabled only
-        ' when iStatus is 1.
+        ' when iStatus is 1 and the branch allows it.
         If iStatus > 1 Then Exit Sub
         If Not tabList.SelectedTabPage Is pageDoc Then Exit Sub
-        btnAutoID.Enabled = (iStatus = 1)
+        btnAutoID.Enabled = (iStatus = 1) AndAlso cmbBranchID.GetColumnValue("IsEdit", 0)
         DetailLoad(False)
+    End Sub
+    Private Sub cmbBranchID_TextChanged(sender As Object, e As EventArgs) Handles cmbBranchID.TextChanged
+        ' The branch is bound after MRowID, so on moving to a document of another branch its
+        ' IsEdit is read again here.
+        If iStatus = 1 Then btnAutoID.Enabled = cmbBranchID.GetColumnValue("IsEdit", 0)
     End Sub
 
 End Class
