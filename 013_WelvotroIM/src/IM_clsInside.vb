@@ -267,6 +267,7 @@ Public Class IM_clsInside
                     .MenuAllow.ParaFR.EntryID = row("DocumentID")
                     .MenuAllow.ParaFR.SessionID = SessionID
                     .ShowDialog()
+                    .Dispose()
                 End With
 
             Case "IE"
@@ -278,6 +279,7 @@ Public Class IM_clsInside
                     .MenuAllow.ParaFR.EntryID = row("DocumentID")
                     .MenuAllow.ParaFR.SessionID = SessionID
                     .ShowDialog()
+                    .Dispose()
                 End With
         End Select
     End Sub

@@ -330,6 +330,7 @@ Public Class IM_clsMove
                     .MenuAllow.ParaFR.EntryID = dr.Item("DocumentID")
                     .MenuAllow.ParaFR.SessionID = SessionID
                     .ShowDialog()
+                    .Dispose()
                 End With
             Case "IN"
                 With New IM_prtVoucherIN
@@ -339,6 +340,7 @@ Public Class IM_clsMove
                     .MenuAllow.ParaFR.EntryID = dr.Item("DocumentID")
                     .MenuAllow.ParaFR.SessionID = SessionID
                     .ShowDialog()
+                    .Dispose()
                 End With
             Case "IT"
                 With New IM_prtVoucherIT
@@ -348,6 +350,7 @@ Public Class IM_clsMove
                     .MenuAllow.ParaFR.EntryID = dr.Item("DocumentID")
                     .MenuAllow.ParaFR.SessionID = SessionID
                     .ShowDialog()
+                    .Dispose()
                 End With
         End Select
 
@@ -547,6 +550,7 @@ Public Class IM_clsMove
                         "Anh/Chị vui lòng kiểm tra lại nhé."
                     .Data = dta
                     .ShowDialog()
+                    .Dispose()
                 End With
                 Return True
             End If

@@ -244,6 +244,7 @@ Public Class IM_clsRecord
             .MenuAllow.ParaFR.EntryID = drNow("DocumentID")
             .MenuAllow.ParaFR.SessionID = SessionID
             .ShowDialog()
+            .Dispose()
         End With
     End Sub
 #End Region

@@ -408,6 +408,7 @@ Public Class IM_clsRequire
 					.MenuAllow.ParaFR.SessionID = SessionID
 					.TransIV = dr("TransIV")
 					.ShowDialog()
+					.Dispose()
 				End With
 			Case "IR"
 				With New IM_prtVoucherIR
@@ -418,6 +419,7 @@ Public Class IM_clsRequire
 					.MenuAllow.ParaFR.SessionID = SessionID
 					.TransIV = dr("TransIV")
 					.ShowDialog()
+					.Dispose()
 				End With
 		End Select
 	End Sub
@@ -696,6 +698,7 @@ Public Class IM_clsRequire
 					.Msg = "Một số mặt hàng Yêu cầu nhập/xuất ngoài giới hạn cho phép (Quá ít hoặc Quá nhiều)." & vbCrLf & "Anh/Chị vui lòng kiểm tra lại nhé."
 					.Data = _data
 					.ShowDialog()
+					.Dispose()
 				End With
 				Return True
 			End If
