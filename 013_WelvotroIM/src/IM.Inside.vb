@@ -364,6 +364,7 @@ ErrorLoad:
                 Next
                 JS_Data.JS_DelRow(List.ItemData, "ItemID", "", 4)
             End If
+            .Dispose()
         End With
         flpTools.Options.CloseOnOuterClick = True
     End Sub

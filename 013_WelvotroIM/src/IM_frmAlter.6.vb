@@ -165,6 +165,7 @@ Partial Public Class IM_frmAlter
                 .IsAuto = List.Trans.IsAuto
                 ' The document number changes only when the dialog returns OK.
                 If .ShowDialog = Windows.Forms.DialogResult.OK Then txtDocumentID.Text = .EntryID2
+                .Dispose()
             End With
         Else
             If Not BefSave(1) Then Exit Sub

@@ -578,6 +578,7 @@ ErrCalc:
                 If .ShowDialog() = Windows.Forms.DialogResult.OK Then
                     txtEntryID.Text = .EntryID2
                 End If
+                .Dispose()
             End With
         Else
             If Not BefSave(1) Then Exit Sub

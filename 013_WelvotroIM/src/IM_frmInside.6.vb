@@ -179,6 +179,7 @@ Partial Public Class IM_frmInside
                 If .ShowDialog = Windows.Forms.DialogResult.OK Then
                     txtDocumentID.Text = .EntryID2
                 End If
+                .Dispose()
             End With
         Else
             If BefSave(1) = False Then Return 'Commit 1'

@@ -42,6 +42,7 @@ Partial Public Class IM_frmMoveIN
                 If .ShowDialog() = DialogResult.OK Then
                     txtDocumentID.Text = .EntryID2
                 End If
+                .Dispose()
             End With
         End If
     End Sub

@@ -394,6 +394,7 @@ L1:
                 .IsAuto = [List].Trans.IsAuto
                 Dim drr As DialogResult = .ShowDialog
                 If drr = DialogResult.OK Then txtDocumentID.Text = .EntryID2
+                .Dispose()
             End With
         Else
             If Not BefSave(1) Then Exit Sub

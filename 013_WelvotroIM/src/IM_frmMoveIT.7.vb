@@ -119,6 +119,7 @@ Partial Public Class IM_frmMoveIT
                 Next
                 JS_DelRow(List.ItemData, "ItemID", "", 4)
             End If
+            .Dispose()
         End With
         flpTools.Options.CloseOnOuterClick = True
     End Sub

@@ -469,6 +469,7 @@ L1:
                 If Frm.ShowDialog() = Windows.Forms.DialogResult.OK Then
                     txtDocumentID.Text = .EntryID2
                 End If
+                .Dispose()
             End With
         Else
             If BefSave(1) = False Then Exit Sub

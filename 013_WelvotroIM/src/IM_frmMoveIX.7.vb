@@ -37,6 +37,7 @@ Partial Public Class IM_frmMoveIX
             Next
             Call JS_DelRow(List.ItemData, "ItemID", "", 4)
         End If
+        frm.Dispose()
         frm = Nothing
         flpTools.Options.CloseOnOuterClick = True
     End Sub

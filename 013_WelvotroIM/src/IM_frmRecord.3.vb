@@ -382,6 +382,7 @@ UnEntry:
                 .EntryID1 = txtDocumentID.Text
                 .IsAuto = False
                 If .ShowDialog = DialogResult.OK Then txtDocumentID.Text = .EntryID2
+                .Dispose()
             End With
         Else                '"SAVE"
             If Not BefSave(1) Then Exit Sub

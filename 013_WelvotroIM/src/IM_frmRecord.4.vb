@@ -190,6 +190,7 @@ Partial Public Class IM_frmRecord
                     JS_DelRow(List.ItemData, "ItemID", "")
                 End With
             End If
+            .Dispose()
         End With : flpTools.Options.CloseOnOuterClick = True
     End Sub
     Private Sub btnBal_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnBal.Click

@@ -233,6 +233,7 @@ Partial Public Class IM_frmRequire
                 .EntryDate = cldDocumentDate.DateTime
                 .EntryID1 = txtDocumentID.Text : .IsAuto = List.Trans.IsAuto
                 If .ShowDialog() = DialogResult.OK Then txtDocumentID.Text = .EntryID2
+                .Dispose()
             End With
         Else
             If BefSave(1) = False Then Return

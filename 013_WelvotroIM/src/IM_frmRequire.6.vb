@@ -100,6 +100,7 @@ L0:
                 JS_Data.JS_DelRow(List.ItemData, "ItemID", "", 4)
             End If
 
+            .Dispose()
         End With
 L0:
         flpTools.Options.CloseOnOuterClick = True

@@ -866,6 +866,7 @@ Public Class IM_frmSafetyStock
                 Next
                 JS_Data.JS_DelRow(List.ItemData, "ItemID", "", 4)
             End If
+            .Dispose()
         End With
         flpTools.Options.CloseOnOuterClick = True
     End Sub
