@@ -360,10 +360,11 @@ Public Class IM_frmEvaluteCalc
         Else
             JS_WaitFormClose()
             Try
-                ' Exceptions from posting are swallowed, so the document stays saved even when its
-                ' entries fail to post.
+                ' Exceptions from posting are shown to the user; the document stays saved even when
+                ' its entries fail to post.
                 Dev.EntryPost(cmbBranchID.Text, Dev.MRowID, cldDocumentDate.DateTime)
             Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Critical)
             End Try
         End If
     End Sub

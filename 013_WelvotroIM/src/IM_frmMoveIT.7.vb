@@ -146,6 +146,7 @@ Partial Public Class IM_frmMoveIT
             Try
                 Dev.EntryPost(List.ListPosition())
             Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Critical)
             End Try
         End If
     End Sub

@@ -556,9 +556,10 @@ Public Class IM_frmStockAzb
         JS_WaitFormClose()
         Try
             ' The document is already saved when this runs. A posting exception is caught here and
-            ' dropped, so the success message set in ClickSave stays on screen.
+            ' shown to the user.
             Dev.EntryPost(cmbBranchID.Text, Dev.MRowID, cldDocumentDate.DateTime)
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
     End Sub
 
