@@ -235,6 +235,7 @@ ErrorLoad:
 
 ErrorLoad:
         JS_Funs.JS_WaitFormClose()
+        If Err.Number <> 0 Then JS_ActionBar1.MsgSet = Err.Description
     End Sub
 
     '0.ActionBar1_ButtonClick

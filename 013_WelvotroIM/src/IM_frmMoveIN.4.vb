@@ -355,8 +355,8 @@ Partial Public Class IM_frmMoveIN
         End Select
     End Sub
     Private Sub SB_Load()
-        ' Any error jumps to L0, skipping the remaining steps, so the wait form is closed on both
-        ' paths.
+        ' Any error jumps to L0, skipping the remaining steps and showing its description, so the
+        ' wait form is closed on both paths.
         On Error GoTo L0
         Dim Row As DataRow
         JS_WaitFormShow()
@@ -380,6 +380,7 @@ Partial Public Class IM_frmMoveIN
 
 L0:
         JS_WaitFormClose()
+        If Err.Number <> 0 Then JS_ActionBar1.MsgSet = Err.Description
     End Sub
 #End Region
 

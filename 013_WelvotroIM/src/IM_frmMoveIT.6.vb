@@ -478,8 +478,8 @@ Partial Public Class IM_frmMoveIT
     End Sub
 
     Private Sub SB_Load()
-        ' On any error, execution jumps to err_ex, skipping the remaining steps without a message.
-        ' The wait form is closed on both paths.
+        ' On any error, execution jumps to err_ex, skipping the remaining steps and showing its
+        ' description. The wait form is closed on both paths.
         On Error GoTo err_ex
         JS_WaitFormShow()
 
@@ -503,12 +503,13 @@ Partial Public Class IM_frmMoveIT
 
 err_ex:
         JS_WaitFormClose()
+        If Err.Number <> 0 Then JS_ActionBar1.MsgSet = Err.Description
 
     End Sub
 
     Private Sub BS_Load()
-        ' On any error, execution jumps to err_ex, skipping the remaining steps without a message.
-        ' The wait form is closed on both paths.
+        ' On any error, execution jumps to err_ex, skipping the remaining steps and showing its
+        ' description. The wait form is closed on both paths.
         On Error GoTo err_ex
         JS_WaitFormShow()
 
@@ -532,6 +533,7 @@ err_ex:
 
 err_ex:
         JS_WaitFormClose()
+        If Err.Number <> 0 Then JS_ActionBar1.MsgSet = Err.Description
 
     End Sub
 #End Region

@@ -431,6 +431,7 @@ Partial Public Class IM_frmMoveIX
         tabDetail.SelectedTabPage = pageDetail
 L0:
         JS_WaitFormClose()
+        If Err.Number <> 0 Then JS_ActionBar1.MsgSet = Err.Description
     End Sub
     Private Sub BS_Load()
         On Error GoTo L0
@@ -448,6 +449,7 @@ L0:
         tabDetail.SelectedTabPage = pageDetail
 L0:
         JS_WaitFormClose()
+        If Err.Number <> 0 Then JS_ActionBar1.MsgSet = Err.Description
     End Sub
     Private Sub tabEntry_CustomHeaderButtonClick(sender As Object, e As DevExpress.XtraTab.ViewInfo.CustomHeaderButtonEventArgs) Handles tabEntry.CustomHeaderButtonClick
         Select Case e.Button.Tag
