@@ -31,7 +31,8 @@ Partial Public Class IM_frmRequire
         If iStatus <= 1 Then Exit Sub
         If Not cmbTransRQ.Text.Equals("") Then Exit Sub
 
-        ' Any runtime error jumps to L0 so the flyout's outer-click closing is still restored.
+        ' Any runtime error jumps to L0 so the flyout's outer-click closing is still restored and
+        ' the error is shown.
         On Error GoTo L0
         flpTools.Options.CloseOnOuterClick = False
 
@@ -46,6 +47,7 @@ Partial Public Class IM_frmRequire
         End If
 L0:
         flpTools.Options.CloseOnOuterClick = True
+        If Err.Number <> 0 Then JS_Funs.JS_WaitFormClose() : MsgBox(Err.Description, MsgBoxStyle.Critical)
     End Sub
 
     Private Sub btnGet_Click(sender As Object, e As EventArgs) Handles btnGet.Click
