@@ -276,7 +276,7 @@ Partial Public Class IM_frmAlter
                 ' If the editor is missing or the key is not found, nothing is copied from the
                 ' item.
                 If slk Is Nothing Then GoTo Exit1
-                Dim Value As String = dgvExp.GetRowCellValue(e.RowHandle, e.Column.Name)
+                Dim Value As String = JS_Funs.JS_IsNull(dgvExp.GetRowCellValue(e.RowHandle, e.Column.Name), "")
                 Dim Row2 = slk.GetRowByKeyValue(Value)
                 If Row2 Is Nothing Then GoTo Exit1
                 Select Case e.Column.Name

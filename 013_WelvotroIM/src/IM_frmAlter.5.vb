@@ -268,7 +268,7 @@ Partial Public Class IM_frmAlter
         Select Case e.Column.Name
             Case "ItemID" : Dim oSlk As JS_SearchX = TryCast(Me.dgvImp.Columns(e.Column.Name).ColumnEdit, JS_SearchX)
                 If IsNothing(oSlk) Then GoTo ReturnCalc
-                Dim ItemID As String = CStr(Me.dgvImp.GetRowCellValue(e.RowHandle, e.Column.Name))
+                Dim ItemID As String = CStr(JS_Funs.JS_IsNull(Me.dgvImp.GetRowCellValue(e.RowHandle, e.Column.Name), ""))
                 Dim ItemRow As Object = oSlk.GetRowByKeyValue(ItemID)
                 If IsNothing(ItemRow) Then GoTo ReturnCalc
                 Select Case e.Column.Name

@@ -185,7 +185,7 @@ Public Class IM_frmEvalute
             Case "ItemID"
                 Dim Search As JS_SearchX = TryCast(dgvItem.Columns("ItemID").ColumnEdit, JS_SearchX)
                 If Search Is Nothing Then Exit Sub
-                Dim Item = Search.GetRowByKeyValue(CStr(Row("ItemID")))
+                Dim Item = Search.GetRowByKeyValue(CStr(JS_Funs.JS_IsNull(Row("ItemID"), "")))
                 If Item Is Nothing Then Exit Sub
                 Row("ItemName1") = Item("ItemName1")
                 Row("UMID1") = Item("UMID1")

@@ -267,7 +267,7 @@ Partial Public Class IM_frmInside
                 If Slk Is Nothing Then Exit Sub
 
                 Dim s As String
-                s = dgvItem.GetRowCellValue(e.RowHandle, e.Column.Name)
+                s = JS_Funs.JS_IsNull(dgvItem.GetRowCellValue(e.RowHandle, e.Column.Name), "")
                 Dim dr = Slk.GetRowByKeyValue(s)
                 If dr Is Nothing Then Exit Sub
 

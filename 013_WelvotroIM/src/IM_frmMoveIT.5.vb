@@ -43,7 +43,7 @@ Partial Public Class IM_frmMoveIT
             Case "ItemID"
                 Dim sltl As JS_SearchX = TryCast(CType(dgvItem.Columns(e.Column.Name).ColumnEdit, JS_SearchX), JS_SearchX)
                 If sltl Is Nothing Then GoTo L1
-                Dim itemid As String = CStr(dgvItem.GetRowCellValue(e.RowHandle, e.Column.Name))
+                Dim itemid As String = CStr(JS_Funs.JS_IsNull(dgvItem.GetRowCellValue(e.RowHandle, e.Column.Name), ""))
                 Dim drvX = sltl.GetRowByKeyValue(itemid)
                 ' An item id that the lookup does not know leaves the row as it was.
                 If drvX Is Nothing Then GoTo L1

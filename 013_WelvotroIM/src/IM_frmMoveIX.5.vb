@@ -198,7 +198,7 @@ Partial Public Class IM_frmMoveIX
             Case "ItemID"
                 Dim rItem As JS_SearchX = TryCast(dgvItem.Columns(e.Column.Name).ColumnEdit, JS_SearchX)
                 If rItem Is Nothing Then GoTo L1
-                Dim strKey As String = CStr(dgvItem.GetRowCellValue(e.RowHandle, e.Column.Name))
+                Dim strKey As String = CStr(JS_Funs.JS_IsNull(dgvItem.GetRowCellValue(e.RowHandle, e.Column.Name), ""))
                 Dim c As Object = rItem.GetRowByKeyValue(strKey)
                 If c Is Nothing Then GoTo L1
                 Select Case e.Column.Name

@@ -178,7 +178,7 @@ UnEntry:
             Case "ItemID"
                 Dim cmb As JS_SearchX = TryCast(dgvItem.Columns(e.Column.Name).ColumnEdit, JS_SearchX)
                 If cmb Is Nothing Then Exit Sub
-                Dim ID As String = dgvItem.GetRowCellValue(e.RowHandle, e.Column.Name)
+                Dim ID As String = JS_Funs.JS_IsNull(dgvItem.GetRowCellValue(e.RowHandle, e.Column.Name), "")
                 Dim drPara As Object = cmb.GetRowByKeyValue(ID)
                 If drPara Is Nothing Then Exit Sub
                 Select Case e.Column.Name

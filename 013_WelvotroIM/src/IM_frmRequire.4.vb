@@ -319,7 +319,7 @@ EndCheck:
             Case "ItemID"
                 Dim slkItem As JS_SearchX = TryCast(dgvItem.Columns(e.Column.Name).ColumnEdit, JS_SearchX)
                 If slkItem Is Nothing Then Exit Sub
-                Dim ItemValue As String = dgvItem.GetRowCellValue(e.RowHandle, e.Column.Name)
+                Dim ItemValue As String = JS_Funs.JS_IsNull(dgvItem.GetRowCellValue(e.RowHandle, e.Column.Name), "")
                 Dim vItemData As Object = slkItem.GetRowByKeyValue(ItemValue)
                 If vItemData Is Nothing Then Exit Sub
 

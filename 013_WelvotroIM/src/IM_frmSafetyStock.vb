@@ -408,7 +408,7 @@ Public Class IM_frmSafetyStock
                 End If
 
                 Dim KeyFieldName As String = _
-                    CType(dgvItem.GetRowCellValue(e.RowHandle, e.Column.Name), String)
+                    CType(JS_Funs.JS_IsNull(dgvItem.GetRowCellValue(e.RowHandle, e.Column.Name), ""), String)
                 ' An ItemID not found in the lookup leaves the row's name and units unchanged.
                 Dim SearchX = Combo.GetRowByKeyValue(KeyFieldName)
                 If SearchX Is Nothing Then
