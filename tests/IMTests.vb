@@ -1536,4 +1536,31 @@ Public Class IMTests
         Assert.Equal({"25 50 1 " & S1 & " " & S2}, Rows("SELECT CONCAT(CAST(QtyUM1 AS SIGNED), ' ', CAST(QtyUM2 AS SIGNED), ' ', IsScale, ' ', StoreID1, ' ', StoreID2) " &
                                                        "FROM IM_tblMoveItem WHERE MRowID = '" & CStr(doc.ListPosition()("MRowID")) & "'"))
     End Sub
+
+    ' IMZE's issue is saved at the time of its time box (the end of the day, as it opens), not at the start of its day. The cost
+    ' account is set up first with the type IMZ2's test gives it (7), which IssueRun's INSERT IGNORE would otherwise hold at 0.
+    <Fact>
+    Public Sub Revaluation_SavesItsIssueAtTheTimeOfItsTimeBox()
+        Clear()
+        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('632T9M', 'Giá vốn thử', 7)")
+        Exec("REPLACE INTO IM_tblEvalute (MRowID, PeriodID, BranchID) VALUES ('T9MEV', DATE_FORMAT(CURDATE(), '%Y/%m'), '" & JS_BranchID & "')")
+        Exec("INSERT INTO IM_tblEvaluteItem (MRowID, ItemID, CostUM1) VALUES ('T9MEV', '" & Item & "', 120)")
+        Stock("II", S1, 10D, 1000D, Today)
+        IssueRun("IMZE")
+        Assert.Equal({"23:59"}, Rows("SELECT DATE_FORMAT(EntryTime, '%H:%i') FROM GA_tblEntry WHERE SysID = 'IEV' AND MRowID IN (SELECT MRowID FROM IM_tblEntryItem WHERE ItemID = '" & Item & "')"))
+    End Sub
+
+    ' IP's line whose item is cleared while it is typed stays on the screen without its item.
+    <Fact>
+    Public Sub Plan_ClearingTheItemOfALine_LeavesTheLineWithoutItsItem()
+        Clear()
+        Dim screen = Session.Open("IP")
+        Session.Press(screen, "btnAdd")
+        Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
+        If lines.RowCount = 0 Then CType(screen, IM_frmMaster).ItemNew()
+        lines.SetRowCellValue(0, "ItemID", Item)
+        lines.SetRowCellValue(0, "ItemID", Nothing)
+        Assert.True(IsDBNull(lines.GetRowCellValue(0, "ItemID")))
+        Assert.Equal(2, CType(screen, JS_Form).iStatus)
+    End Sub
 End Class
