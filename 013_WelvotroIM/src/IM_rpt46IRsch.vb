@@ -34,7 +34,9 @@ Public Class IM_rpt46IRsch
             Return False
         End If
 
-        If DateDiff(DateInterval.Day, AP_PeriodDate1.Date1, AP_PeriodDate1.Date2) > 93 Then
+        ' A range is rejected when Date2 is more than 93 days after today, the day it is reset to
+        ' below.
+        If DateDiff(DateInterval.Day, Today, AP_PeriodDate1.Date2) > 93 Then
             JS_ShowAlert(Me, "Anh/Chị chỉ có thể in lịch nhận hàng trong vòng 90 ngày, kể từ hôm nay.", "Thông báo . . .")
             Return False
         End If
