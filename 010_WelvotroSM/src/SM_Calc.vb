@@ -44,16 +44,9 @@ Public Class SM_Calc
             .QtyUM1 = "QtyUM1"
             .QtyUM2 = "QtyUM2"
             .QtyUM3 = "QtyUM3"
-            If {"SQ", "SO", "SV"}.Contains(TransID) Then
-                .CostUM1 = ""
-                .CostUM2 = ""
-                .CostAmt = ""
-            Else
-                .CostUM1 = "CostUM1"
-                .CostUM2 = "CostUM2"
-                .CostAmt = "CostAmt"
-            End If
         End With
+        ' TransID's setter sets the cost columns; with no TransID yet, cost is tracked.
+        TransID = Nothing
     End Sub
 #End Region
 
