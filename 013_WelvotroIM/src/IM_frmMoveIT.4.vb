@@ -270,7 +270,7 @@ Ends:
     Function ItemNew() As DataRow
         Dim NewRow As DataRow = List.ItemNew()
         '----------------------------------------
-        If slkIEmodeID.Equals("") Then Return NewRow
+        If slkIEmodeID.Text.Equals("") Then Return NewRow
         ' Mode 1 fills the target store from the mode's StoreID; any other mode fills the source
         ' store instead.
         Select Case slkIEmodeID.GetColumnValue("iIEMode", 0)
@@ -387,7 +387,7 @@ Ends:
         '************************************************************************************
         Select Case dgvItem.FocusedColumn.Name
             Case "LotNo"
-                Dim ltFilter As New AP_frmLotBal
+                Using ltFilter As New AP_frmLotBal
                 With ltFilter
                     .List.IsBal = True
                     .List.BranchID = cmbBranchID.Text
@@ -407,11 +407,12 @@ Ends:
                         dgvItem.SetFocusedCell()
                     End If
                 End With
+                End Using
             Case "IdentityID"
                 If e.Button.Tag.Equals("Delete") Then
                     rowCur("IdentityID") = ""
                 ElseIf e.Button.Tag.Equals("Search") Then
-                    Dim IdentityList As New SS_frmIdentityBal_Find
+                    Using IdentityList As New SS_frmIdentityBal_Find
                     With IdentityList
                         ' Serial identities are searched in the source store of the row.
                         .StoreID = rowCur("StoreID1")
@@ -445,13 +446,14 @@ Ends:
                             dgvItem.SetFocusedCell()
                         End If
                     End With
+                    End Using
                 End If
             Case "SOID"
                 If e.Button.Tag.Equals("Delete") Then
                     rowCur("SOmRowID") = ""
                     rowCur("SOID") = ""
                 Else
-                    Dim printFind As New AP_frmPrintList
+                    Using printFind As New AP_frmPrintList
                     With printFind
                         ' Each opening of the list uses a fresh session id.
                         .Listed.SessionID = JS_NewID()
@@ -474,6 +476,7 @@ Ends:
                             End If
                         End If
                     End With
+                    End Using
                 End If
             Case Else
                 Dim setRMk As New AP_Remark
