@@ -90,7 +90,7 @@ Partial Public Class IM_frmMoveIT
                 On Error GoTo L1
                 ' CalcIM writes other cells of the same row, which raise this event again; while a
                 ' calculation is running those nested changes are not recalculated.
-                If CalcIM.IsCalculating Then GoTo L1
+                If CalcIM.IsCalculating Then Exit Sub
                 ' Scale rows go through CalcAmt and the others through CalcQty; the edited column
                 ' name is passed so the calculation knows which value was typed.
                 If CBool(drv("IsScale")) Then
@@ -103,14 +103,14 @@ Partial Public Class IM_frmMoveIT
                 dgvItem.UpdateSummary()
             Case "CostUM1", "CostUM2", "CostAmt"
                 On Error GoTo L1
-                If CalcIM.IsCalculating Then GoTo L1
+                If CalcIM.IsCalculating Then Exit Sub
                 CalcIM.CalcQty(drv, e.Column.Name)
 
                 Call ItemAdd()
                 dgvItem.UpdateSummary()
         End Select
-' Every path ends here, including runtime errors trapped by On Error GoTo L1, so IsCalculating is
-' always cleared before the handler returns.
+' Every path except a nested change ends here, including runtime errors trapped by On Error GoTo L1,
+' so IsCalculating is cleared before the outer handler returns.
 L1:
         CalcIM.IsCalculating = False
     End Sub
@@ -438,11 +438,11 @@ L1:
         For Each drIt As DataRow In [List].ItemData.Rows
             Select Case slkIEmodeID.GetColumnValue("iIEMode", 0)
                 Case 1
-                    If CStr(slkIEmodeID.GetColumnValue("StoreID", "")).Equals("") Then
+                    If Not CStr(slkIEmodeID.GetColumnValue("StoreID", "")).Equals("") Then
                         drIt("StoreID2") = slkIEmodeID.GetColumnValue("StoreID", "")
                     End If
                 Case Else
-                    If CStr(slkIEmodeID.GetColumnValue("StoreID", "")).Equals("") Then
+                    If Not CStr(slkIEmodeID.GetColumnValue("StoreID", "")).Equals("") Then
                         drIt("StoreID1") = slkIEmodeID.GetColumnValue("StoreID", "")
                     End If
             End Select
