@@ -209,6 +209,10 @@ UnEntry:
                         If CBool(dr.Item("IsScale")) Then Exit Sub  'Weight formula
                         QtyCalc.CalcQty(dr, e.Column.Name)
                 End Select
+            Case "Factor1", "QtyUM1", "QtyUM2", "QtyUM3"
+                If QtyCalc.IsCalculating Then Exit Sub
+                If CBool(dr.Item("IsScale")) Then Exit Sub  'Weight formula
+                QtyCalc.CalcQty(dr, e.Column.Name)
         End Select
     End Sub
 
@@ -225,9 +229,9 @@ UnEntry:
         Dim dr As DataRow = dgvItem.GetDataRow(dgvItem.FocusedRowHandle)
         Select Case dgvItem.FocusedColumn.Name
             Case "ItemID", "ColorID", "SizeID"
-                ' Lines with IsScale set cannot change item, color or size. dr is read without a
-                ' null check here.
-                If CBool(dr.Item("IsScale")) Then e.Cancel = True : Exit Sub 'Weight formula
+                ' Lines with IsScale set cannot change item, color or size. A row with no data row
+                ' is not checked for IsScale.
+                If dr IsNot Nothing AndAlso CBool(dr.Item("IsScale")) Then e.Cancel = True : Exit Sub 'Weight formula
                 With TryCast(dgvItem.Columns("ItemID").ColumnEdit, JS_SearchX)
                     ' Only items that are not locked can be picked.
                     .Filter = New DevExpress.Data.Filtering.InOperator("IsLocked", New Boolean() {False})
