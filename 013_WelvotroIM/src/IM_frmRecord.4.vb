@@ -212,7 +212,8 @@ L0:     JS_WaitFormClose() : flpTools.Options.CloseOnOuterClick = True
             Call QtyCalc.CalcQty(dw, "QtyUM1")
         Next
         QtyCalc.IsCalculating = False : dgvItem.UpdateSummary()
-L0:     QtyCalc.IsCalculating = False : JS_WaitFormClose()
+L0:     Dim sErr As String = Err.Description : QtyCalc.IsCalculating = False : JS_WaitFormClose()
+        If Err.Number <> 0 OrElse sErr <> "" Then MsgBox(sErr, MsgBoxStyle.Exclamation)
     End Sub
     Private Sub SS_Load()
         On Error GoTo L0 : JS_WaitFormShow() : Call List.ItemSS_Get() : dgcItem.DataSource = List.ItemBind : tabDetail.SelectedTabPage = pageDetail
