@@ -54,7 +54,7 @@ Partial Class IM_frmRequire
                 Where row.Field(Of Byte)("iItem") > 0
                 Select row
             .SearchX = cld
-            .DataSet(JS_dtItem.Copy())
+            .DataSet(If(tmp.Any(), tmp.CopyToDataTable(), JS_dtItem.Clone()))
 
             If IsShowed Then Exit Sub
             AddHandler cld.AftRefresh, AddressOf Item_DataLoad
