@@ -62,7 +62,7 @@ Partial Public Class IM_frmRequire
                     GoTo EndCheck
                 Else
                     If DateDiff(DateInterval.Day, cldDocumentDate.DateTime, cldDeclDate.DateTime) < 0 Then
-                        JS_ErrorPro.SetError(cldContDate, "Ngày mở tờ khai không đúng.")
+                        JS_ErrorPro.SetError(cldDeclDate, "Ngày mở tờ khai không đúng.")
                         tabEntry.SelectedTabPage = pageDev
                         GoTo EndCheck
                     End If
