@@ -251,7 +251,7 @@ Partial Public Class IM_frmRequire
         For Each iRow In List.ItemData.Rows
             QtyCalc.CalcQty(iRow, "QtyUM1")
         Next
-        QtyCalc.IsCalculating = True
+        QtyCalc.IsCalculating = False
         dgvItem.UpdateSummary()
     End Sub
 
