@@ -832,16 +832,17 @@ Public Class IM_frmSafetyStock
 
     Private Sub btnExcel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnExcel.Click
         flpTools.Options.CloseOnOuterClick = False
-        Dim Excel As New AP_ImportExcel() With {.Excel = "IML.xlsx"}
-        ' A cancelled import dialog leaves the lines untouched.
-        If Excel.ShowDialog() <> Windows.Forms.DialogResult.OK Then
-        Else
-            JS_WaitFormShow()
-            List.ItemExcel()
-            ' The grid is rebound after import to show the lines in ItemData.
-            dgcItem.DataSource = List.ItemData
-            JS_WaitFormClose()
-        End If
+        Using Excel As New AP_ImportExcel() With {.Excel = "IML.xlsx"}
+            ' A cancelled import dialog leaves the lines untouched.
+            If Excel.ShowDialog() <> Windows.Forms.DialogResult.OK Then
+            Else
+                JS_WaitFormShow()
+                List.ItemExcel()
+                ' The grid is rebound after import to show the lines in ItemData.
+                dgcItem.DataSource = List.ItemData
+                JS_WaitFormClose()
+            End If
+        End Using
         flpTools.HidePopup()
         flpTools.Options.CloseOnOuterClick = True
     End Sub
