@@ -80,19 +80,19 @@ Public Class IM_frmViewAvg2
         For Each DataRow As DataRow In ItemAVG.ScaleList.Rows
             With DataRow
                 .ClearErrors()
-                If .Item("CostAcctID").Equals("") Then
+                If Libs.JS_Funs.JS_IsNull(.Item("CostAcctID"), "").Equals("") Then
                     .SetColumnError("CostAcctID", "Ô (Cell) này bắt buộc nhập.")
                     ' A hidden column is shown so its error can be seen.
                     dgvList.Columns("CostAcctID").Visible = True
                 End If
                 ' IsProj and IsJob come from the row's account: on load, and from the chosen one in CellValueChanged.
-                If .Item("IsProj") = 1 Then
+                If Libs.JS_Funs.JS_IsNull(.Item("IsProj"), 0) = 1 Then
                     If Libs.JS_Funs.JS_IsNull(.Item("ProjID"), "").Equals("") Then
                         .SetColumnError("ProjID", "Ô (Cell) này bắt buộc nhập.")
                         dgvList.Columns("ProjID").Visible = True
                     End If
                 End If
-                If .Item("IsJob") = 1 Then
+                If Libs.JS_Funs.JS_IsNull(.Item("IsJob"), 0) = 1 Then
                     If Libs.JS_Funs.JS_IsNull(.Item("JobID"), "").Equals("") Then
                         .SetColumnError("JobID", "Ô (Cell) này bắt buộc nhập.")
                         dgvList.Columns("JobID").Visible = True
