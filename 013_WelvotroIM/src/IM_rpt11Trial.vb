@@ -254,10 +254,10 @@ Public Class IM_rpt11Trial
         If RunSP() = False Then Exit Sub
         Select Case iReturn
             Case 2
-                ' Columns are re-shown and hidden before binding, so the grid matches the
+                ' Columns are re-shown and hidden after binding, so the grid matches the
                 ' checkboxes used for this run.
-                HideColumns()
                 dgcGrid.DataSource = DataDetail
+                HideColumns()
                 dgbGrid.ExpandAllGroups()
                 tabGrid.SelectedTabPage = pageGrid
 
@@ -341,10 +341,10 @@ Public Class IM_rpt11Trial
                 DataDetail = .ReturnDataTable
             End With
             ' Any returned table counts as success, including an empty one. Exceptions are
-            ' swallowed and give False, so Print stops silently.
+            ' shown to the user and give False, so Print stops.
             If DataDetail Is Nothing = False Then iRes = True
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
 
         Return iRes
@@ -409,9 +409,10 @@ Public Class IM_rpt11Trial
 
     Private Sub ClickBef(ByVal sender As System.Object, ByVal e As System.EventArgs)
         JS_ErrorPro.Clear()
-        ' The request is refused only when all five of these lists are "%". Branch, location, Abc,
+        ' The request is refused only when all five of these lists are "%" (or empty, for a list
+        ' cleared by its unchecked option). Branch, location, Abc,
         ' color and size do not count toward narrowing the report.
-        If AP_ItemGrpListed1.Text.Equals("%") AndAlso AP_ItemListed1.Text.Equals("%") AndAlso AP_AcctListed1.Text.Equals("%") AndAlso AP_StoreListed1.Text.Equals("%") AndAlso AP_SOListed1.Text.Equals("%") Then
+        If AP_ItemGrpListed1.Text.Equals("%") AndAlso AP_ItemListed1.Text.Equals("%") AndAlso (AP_AcctListed1.Text.Equals("%") OrElse AP_AcctListed1.Text = "") AndAlso (AP_StoreListed1.Text.Equals("%") OrElse AP_StoreListed1.Text = "") AndAlso (AP_SOListed1.Text.Equals("%") OrElse AP_SOListed1.Text = "") Then
             Dim err As String = AP.Func.AP_ShowAlertPanel("ErrorPrt")
             AP_ItemGrpListed1.IsErrorValidate(err)
             AP_ItemListed1.IsErrorValidate(err)
