@@ -223,8 +223,8 @@ Public Class IM_rpt12End
         End Select
     End Sub
     ''' <summary>
-    ''' Returns True only when a table comes back. Any exception yields False, and Print then shows
-    ''' nothing.
+    ''' Returns True only when a table comes back. Any exception is shown to the user and yields
+    ''' False, and Print then shows no output.
     ''' </summary>
     Public Function RunSP() As Boolean
         RunSP = False
@@ -260,7 +260,7 @@ Public Class IM_rpt12End
             End With
             If Not DataDetail Is Nothing Then RunSP = True
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
     End Function
     Private Sub Me_Load(sender As Object, e As EventArgs) Handles Me.Load
