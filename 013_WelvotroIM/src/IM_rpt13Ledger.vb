@@ -91,8 +91,8 @@ Public Class IM_rpt13Ledger : Inherits JS_Form
 
         ' A fresh table, so a failed run cannot leave the previous result in DataDetail.
         DataDetail = New DataTable
-        ' RunSP returns False on any exception without a message, so a failed run just leaves the
-        ' screen as it was.
+        ' RunSP returns False on any exception after showing its message, so a failed run leaves
+        ' the screen as it was.
         If RunSP = False Then Exit Sub
         Select Case iReturn
             Case 2
@@ -176,6 +176,7 @@ Public Class IM_rpt13Ledger : Inherits JS_Form
             ' True only when a table came back; an exception leaves it False.
             If DataDetail IsNot Nothing Then RunSP = True
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
 
         End Try
 
