@@ -92,8 +92,8 @@ Public Class IM_rpt14Card
 
         '----------------------------------------------------------------------------------------------------------------
         DataDetail = New DataTable
-        ' Any exception or a Nothing result ends the run silently; the grid keeps its earlier data
-        ' source.
+        ' An exception (shown to the user by RunSP) or a Nothing result ends the run; the grid
+        ' keeps its earlier data source.
         If Not RunSP() Then Exit Sub
         Select Case iReturn
             Case 2
@@ -128,7 +128,7 @@ Public Class IM_rpt14Card
     ''' when a table came back.
     ''' </summary>
     Function RunSP() As Boolean
-        ' Exceptions are swallowed; False is the only signal the caller gets.
+        ' Exceptions are shown to the user; False is the only signal the caller gets.
         RunSP = False
         Try
             With JS_SVR
@@ -163,6 +163,7 @@ Public Class IM_rpt14Card
             End With
             If Not DataDetail Is Nothing Then RunSP = True
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
     End Function
 
