@@ -35,8 +35,8 @@ Public Class IM_rpt15ImpExp
             ' In quantity-only mode the two cost amount columns are hidden after the layout is
             ' applied, so a saved layout cannot show them again.
             If (DefaultIM.IsOnlyQty) Then
-                .Columns("BCostAmt").Visible = False
-                .Columns("CCostAmt").Visible = False
+                If .Columns("BCostAmt") IsNot Nothing Then .Columns("BCostAmt").Visible = False
+                If .Columns("CCostAmt") IsNot Nothing Then .Columns("CCostAmt").Visible = False
             End If
         End With
     End Sub
@@ -107,6 +107,8 @@ Public Class IM_rpt15ImpExp
         Select Case iReturn
             Case 2 'Xem trên Lưới
                 dgcGrid.DataSource = DataDetail
+                If DefaultIM.IsOnlyQty AndAlso dgbGrid.Columns("BCostAmt") IsNot Nothing Then dgbGrid.Columns("BCostAmt").Visible = False
+                If DefaultIM.IsOnlyQty AndAlso dgbGrid.Columns("CCostAmt") IsNot Nothing Then dgbGrid.Columns("CCostAmt").Visible = False
                 dgbGrid.ExpandAllGroups()
                 tabGrid.SelectedTabPage = pageGrid
                 ' The options panel hides only when rows came back, so an empty result leaves the
