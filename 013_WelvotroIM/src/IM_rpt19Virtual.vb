@@ -55,8 +55,8 @@ Public Class IM_rpt19Virtual
                         & AP_ItemListed1.TextSelected
         End With
 
-        ' Reset before the call. If RunSP fails, it swallows the exception and returns False, the
-        ' grid keeps its old data source and nothing is shown.
+        ' Reset before the call. If RunSP fails, it shows the error message and returns False, the
+        ' grid keeps its old data source and no report is shown.
         DataDetail = New DataTable
         If Not RunSP() Then Exit Sub
 
@@ -115,7 +115,7 @@ Public Class IM_rpt19Virtual
             iReturn = Not DataDetail Is Nothing
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
         Return iReturn
     End Function
