@@ -120,6 +120,7 @@ Public Class IM_rpt20Safety
             End With
             If DataDetail IsNot Nothing Then RunSP = True
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
     End Function
     Private Sub Me_Load(sender As Object, e As EventArgs) Handles MyBase.Load
