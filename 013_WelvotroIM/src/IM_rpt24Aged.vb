@@ -80,7 +80,7 @@ Public Class IM_rpt24Aged
         End With
         ' The table is reset so a failed run never leaves the previous result in place.
         DataDetail = New DataTable
-        ' A False result aborts all three outputs with no message.
+        ' A False result aborts all three outputs.
         If Not RunSP() Then Exit Sub
         Select Case iReturn
             Case 2
@@ -130,6 +130,7 @@ Public Class IM_rpt24Aged
             End With
             If DataDetail IsNot Nothing Then blnReturn = True
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
         Return blnReturn
     End Function
