@@ -93,7 +93,7 @@ Public Class IM_rpt25Cycle
         End Select
     End Sub
     ''' <summary>
-    ''' Returns False on any exception, which is swallowed with no message, or on a null table. An
+    ''' Returns False on any exception, which is shown in a message box, or on a null table. An
     ''' empty table still returns True.
     ''' </summary>
     Public Function RunSP() As Boolean
@@ -124,6 +124,7 @@ Public Class IM_rpt25Cycle
             End With
             If (Not DataDetail Is Nothing) Then Return True
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
     End Function
 #End Region
