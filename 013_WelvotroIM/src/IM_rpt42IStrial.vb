@@ -131,6 +131,7 @@ Public Class IM_rpt42IStrial
             ' If the call throws, ReportData keeps whatever it held from the previous run.
             If Not Me.ReportData Is Nothing Then iResult = True
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
 
         End Try
 
