@@ -121,8 +121,8 @@ Public Class IM_rpt43IRtrial
 
     End Sub
     ''' <summary>
-    ''' Returns False when the call throws or yields Nothing. Print then stops without showing
-    ''' anything.
+    ''' Returns False when the call throws or yields Nothing. A thrown error is shown in a message
+    ''' box. Print then stops without opening any view.
     ''' </summary>
     Public Overloads Function RunSP() As Boolean
         Dim sReturn As Boolean = False
@@ -157,7 +157,7 @@ Public Class IM_rpt43IRtrial
             End With
             If ReportData IsNot Nothing Then sReturn = True
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
         Return sReturn
     End Function
