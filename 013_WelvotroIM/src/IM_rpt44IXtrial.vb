@@ -58,8 +58,8 @@ Public Class IM_rpt44IXtrial
                           AP_ItemListed1.TextSelected + AP_ColorListed1.TextSelected + AP_SizeListed1.TextSelected
         End With
 
-        ' Any exception inside RunSP is swallowed and returns False, so a failed query stops here
-        ' with no message.
+        ' Any exception inside RunSP is shown to the user and returns False, so a failed query stops
+        ' here.
         If RunSP() = False Then Return
         Select Case iReturn
             Case 2
@@ -113,6 +113,7 @@ Public Class IM_rpt44IXtrial
             ' A Nothing result is treated as failure; an empty table still counts as success.
             If ReportData IsNot Nothing Then bRun = True
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
         Return bRun
     End Function
