@@ -128,7 +128,7 @@ Public Class IM_rpt71Import
         End Select
     End Sub
     ''' <summary>
-    ''' Any exception is swallowed and shows only as False, so the caller exits with no message.
+    ''' Any exception is shown to the user in a message box and returns False, so the caller exits.
     ''' </summary>
     Function RunSP() As Boolean
         RunSP = False
@@ -155,6 +155,7 @@ Public Class IM_rpt71Import
             ' An empty table still counts as success; only Nothing fails.
             If Not DataDetail Is Nothing Then RunSP = True
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
     End Function
 
