@@ -99,8 +99,8 @@ Public Class IM_rpt72Export
     End Sub
 
     ''' <summary>
-    ''' Returns True only when the procedure returns a table; any exception is swallowed and yields
-    ''' False.
+    ''' Returns True only when the procedure returns a table; any exception is shown to the user and
+    ''' yields False.
     ''' </summary>
     Public Function RunSP() As Boolean
         RunSP = False
@@ -128,6 +128,7 @@ Public Class IM_rpt72Export
             End With
             If DataDetail IsNot Nothing Then RunSP = True
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
     End Function
     ''' <summary>
