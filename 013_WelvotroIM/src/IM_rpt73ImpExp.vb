@@ -109,7 +109,7 @@ Public Class IM_rpt73ImpExp
         End Select
     End Sub
     ''' <summary>
-    ''' Any exception is swallowed and yields False with no message, so Print just stops.
+    ''' Any exception is shown in a message box and yields False, so Print just stops.
     ''' </summary>
     Public Function RunSP() As Boolean
         RunSP = False
@@ -138,7 +138,7 @@ Public Class IM_rpt73ImpExp
             ' leaves the result False.
             If DataDetail IsNot Nothing Then RunSP = True
         Catch ex As System.Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
     End Function
 #End Region
