@@ -134,8 +134,8 @@ Public Class IM_rpt74Check
 
 #Region " Xử lý số liệu "
     ''' <summary>
-    ''' Returns True only when ReturnDataTable gives a table. Any exception is swallowed and yields
-    ''' False, so Print stops without showing anything.
+    ''' Returns True only when ReturnDataTable gives a table. Any exception is shown in a message box
+    ''' and yields False, so Print stops without showing any results.
     ''' </summary>
     Public Function RunSP() As Boolean
 
@@ -163,7 +163,7 @@ Public Class IM_rpt74Check
 
             If Not DataDetail Is Nothing Then RunSP = True
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
     End Function
 
