@@ -21,7 +21,7 @@ Public Class IM_rpt78Details
             .Layout()
         End With
         With dgbInfo
-            .OptionsBehavior.AutoPopulateColumns = IIf(dgbGrid.Columns.Count <= 0, True, False)
+            .OptionsBehavior.AutoPopulateColumns = IIf(dgbInfo.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
             .OptionsView.ShowViewCaption = True
             .ViewCaption = "Thông tin mã định danh"
@@ -73,6 +73,8 @@ Public Class IM_rpt78Details
             bRes = True
 
         Catch ex As Exception
+            dgcGrid.DataSource = Nothing
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
 
         Return bRes
@@ -93,8 +95,7 @@ Public Class IM_rpt78Details
 
         IdentityGet()
 
-        ' TransGet swallows any error and returns False, so the history grid then keeps showing
-        ' whatever it held before.
+        ' TransGet reports any error, clears the history grid and returns False.
         If TransGet() = False Then Exit Sub
 
         dgcGrid.DataSource = DataDetail
