@@ -77,8 +77,7 @@ Public Class IM_rpt81MoveList : Inherits JS_Form
 
         ' Reset first so an exception in RunSP leaves an empty table, not the previous run's rows.
         DataDetail = New DataTable
-        ' RunSP swallows every exception and returns False, so a failed query ends here with no
-        ' message.
+        ' RunSP reports any exception to the user and returns False, so a failed query ends here.
         If RunSP() = False Then Exit Sub
 
         Select Case iReturn
@@ -131,6 +130,7 @@ Public Class IM_rpt81MoveList : Inherits JS_Form
             End With
             If DataDetail Is Nothing = False Then RunSP = True
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
     End Function
 
