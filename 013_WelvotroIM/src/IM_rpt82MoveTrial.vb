@@ -104,8 +104,8 @@ Public Class IM_rpt82MoveTrial
         End Select
     End Sub
     ''' <summary>
-    ''' Returns False when the procedure throws or returns no table. The exception is swallowed, so
-    ''' Print just stops without any message.
+    ''' Returns False when the procedure throws or returns no table. When it throws, the error
+    ''' message is shown before Print stops.
     ''' </summary>
     Public Function RunSP() As Boolean
         RunSP = False
@@ -134,7 +134,7 @@ Public Class IM_rpt82MoveTrial
             End With
             If DataDetail IsNot Nothing Then RunSP = True
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
     End Function
 #End Region
