@@ -62,8 +62,8 @@ Public Class IM_rpt85Machine
             .iData = AP_iData1.Value
             .OptionText = AP_Branch1.TextSelected & AP_MachineListed1.TextSelected & AP_ItemGrpListed1.TextSelected & AP_ItemListed1.TextSelected
         End With
-        ' RunSP swallows any exception and returns False when the call fails or yields Nothing;
-        ' nothing is shown then.
+        ' RunSP shows any exception's message and returns False when the call fails or yields Nothing;
+        ' no output is shown then.
         If Not RunSP() Then Return
         Select Case iReturn
             Case 2
@@ -116,6 +116,7 @@ Public Class IM_rpt85Machine
             End With
             If DataDetail IsNot Nothing Then iOK = True
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
         Return iOK
     End Function
