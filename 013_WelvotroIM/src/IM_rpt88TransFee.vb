@@ -54,10 +54,14 @@ Public Class IM_rpt88TransFee
             .iData = 1
             .OptionText = AP_Branch1.TextSelected & AP_TransList.TextSelected & AP_ObjectTruck.TextSelected & AP_Transporter.TextSelected
         End With
-        ' The table is cleared before loading. If RunSP fails, the procedure stops silently and
+        ' The table is cleared before loading. If RunSP fails, the previous table is restored and
         ' the grid keeps its previous data source.
+        Dim OldDetail As DataTable = DataDetail
         DataDetail = New DataTable()
-        If RunSP() = False Then Exit Sub
+        If RunSP() = False Then
+            DataDetail = OldDetail
+            Exit Sub
+        End If
         Select Case iReturn
             Case 2
                 'dữ liệu
@@ -86,8 +90,7 @@ Public Class IM_rpt88TransFee
 #Region "RunSP"
     Public Function RunSP() As Boolean
         Dim ReturnValue As Boolean = False
-        ' Any exception is swallowed and reported only as False, so callers cannot tell a server
-        ' error from no data.
+        ' Any exception is shown to the user and the function returns False.
         Try
             With JS_Common.JS_SVR
                 .SqlCmdType = CommandType.StoredProcedure
@@ -108,7 +111,7 @@ Public Class IM_rpt88TransFee
             End With
             If DataDetail IsNot Nothing Then ReturnValue = True
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
         Return ReturnValue
     End Function
