@@ -139,6 +139,7 @@ Public Class IM_rpt89History
             ' without showing a grid, pivot or report.
             If Not DataDetail Is Nothing Then RunSP = True
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
     End Function
 
