@@ -150,7 +150,7 @@ Public Class IM_rpt91Trial
     Function RunSP() As Boolean
         'Purpose: Run StoreProcedure
         RunSP = False
-        ' Any exception is swallowed and the result stays False, so the caller simply stops.
+        ' Any exception is shown to the user and the result stays False, so the caller simply stops.
         Try
             With JS_SVR
                 .SqlCmdType = CommandType.StoredProcedure
@@ -180,6 +180,7 @@ Public Class IM_rpt91Trial
             ' A missing table counts as failure, but an empty one counts as success.
             If DataDetail IsNot Nothing Then RunSP = True
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
     End Function
     '=======================================
