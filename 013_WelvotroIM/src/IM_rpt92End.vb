@@ -22,7 +22,16 @@ Public Class IM_rpt92End
         With dgbGrid
             .OptionsBehavior.AutoPopulateColumns = IIf(dgbGrid.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
-            If AP_Shared.DefaultIM.IsOnlyQty Then
+        End With
+        HideCost()
+    End Sub
+    ''' <summary>
+    ''' Quantity-only mode hides the cost columns once the grid has them: the saved layout's at load,
+    ''' else those that the first grid run's data brings.
+    ''' </summary>
+    Private Sub HideCost()
+        With dgbGrid
+            If AP_Shared.DefaultIM.IsOnlyQty AndAlso .Columns.Count > 0 Then
                 .Columns("DCostAmt").Visible = False
                 .Columns("DCostUM1").Visible = False
                 .Columns("DCostUM2").Visible = False
@@ -79,11 +88,12 @@ Public Class IM_rpt92End
 
         End With
 
-        ' A failed procedure call ends the run here with no message.
+        ' A failed procedure call ends the run here.
         If RunSP() = False Then Exit Sub
         Select Case iReturn
             Case 2
                 dgcGrid.DataSource = DataDetail
+                HideCost()
                 dgbGrid.ExpandAllGroups()
                 tabGrid.SelectedTabPage = pageGrid
                 If dgbGrid.RowCount > 0 Then
@@ -112,8 +122,8 @@ Public Class IM_rpt92End
     End Sub
 
     ''' <summary>
-    ''' Only Date2 is sent, so balances are as of the end date. Any exception is swallowed and
-    ''' leaves the result False.
+    ''' Only Date2 is sent, so balances are as of the end date. Any exception is shown to the user
+    ''' and leaves the result False.
     ''' </summary>
     Public Function RunSP() As Boolean
         RunSP = False
@@ -139,7 +149,7 @@ Public Class IM_rpt92End
                 RunSP = True
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
     End Function
 
