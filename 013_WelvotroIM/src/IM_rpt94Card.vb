@@ -126,8 +126,8 @@ Public Class IM_rpt94Card
     End Sub
     Public Property ParaFR As New Libs.JS_ParaFR
     ''' <summary>
-    ''' Any exception is caught and yields False, as does a Nothing table, so Print then stops
-    ''' without showing anything.
+    ''' Any exception is caught, reported to the user and yields False, as does a Nothing table,
+    ''' so Print then stops without showing any output.
     ''' </summary>
     Public Function RunSP() As Boolean
         Dim R As Boolean = False
@@ -160,7 +160,7 @@ Public Class IM_rpt94Card
             If Not DataDetail Is Nothing Then R = True
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
 
         Return R
