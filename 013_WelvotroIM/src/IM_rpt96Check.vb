@@ -133,6 +133,7 @@ Public Class IM_rpt96Check
             End With
             If DataDetail IsNot Nothing Then bRunSP = True
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
         Return bRunSP
     End Function
