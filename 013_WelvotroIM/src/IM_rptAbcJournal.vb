@@ -190,7 +190,7 @@ Public Class IM_rptAbcJournal
 
         ' A run that throws leaves this empty table rather than the previous results.
         DataDetail = New DataTable
-        ' RunSP swallows errors, so a failed query just stops here with no message.
+        ' RunSP shows the error in a message, so a failed query just stops here.
         If Not RunSP() Then Exit Sub
 
         Select Case (_iReturn)
@@ -253,6 +253,7 @@ Public Class IM_rptAbcJournal
             If DataDetail IsNot Nothing Then RunSP = True
 
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
     End Function
     '' ------------------------- Event of form -----------------------------------------------
@@ -270,6 +271,8 @@ Public Class IM_rptAbcJournal
             AP_PeriodDate1.Date1 = ParaFR.Date1
             AP_PeriodDate1.Date2 = ParaFR.Date2
             ' A "<Listed>" value becomes the "%" wildcard before it goes back into the filter box.
+            AP_ObjList1.Text = Replace(ParaFR.ObjectID, "<Listed>", "%")
+            AP_IEModeList1.Text = Replace(ParaFR.EntryID, "<Listed>", "%")
             AP_AcctListed1.Text = Replace(ParaFR.AccountID, "<Listed>", "%")
             AP_StoreListed1.Text = Replace(ParaFR.StoreID, "<Listed>", "%")
             AP_AbcList1.Text = Replace(ParaFR.LocalID, "<Listed>", "%")
