@@ -259,7 +259,7 @@ Public Class IM_rptAbcTrial : Inherits JS_Form
         DataDetail = New DataTable
         If Not RunSP() Then Exit Sub
 
-        ' Nothing is shown when RunSP fails.
+        ' No output is shown when RunSP fails.
         Select Case _iReturn
             Case 2
                 dgcGrid.DataSource = DataDetail
@@ -295,7 +295,7 @@ Public Class IM_rptAbcTrial : Inherits JS_Form
     End Sub
 
     ''' <summary>
-    ''' Returns False when the call throws, with no message, or when no table comes back. Callers
+    ''' Returns False when the call throws, after showing its message, or when no table comes back. Callers
     ''' treat False as "show nothing".
     ''' </summary>
     Public Function RunSP() As Boolean
@@ -323,6 +323,7 @@ Public Class IM_rptAbcTrial : Inherits JS_Form
             End With
             If DataDetail IsNot Nothing Then _Return = True
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
         Return _Return
     End Function
