@@ -220,8 +220,8 @@ Public Class IM_rptColorSize51
 
     End Sub
     ''' <summary>
-    ''' Any exception inside the call is swallowed and reported only as False, so callers just stop
-    ''' without a message. An empty but non-null table still counts as success.
+    ''' Any exception inside the call is shown to the user and reported as False, so callers stop
+    ''' after the message. An empty but non-null table still counts as success.
     ''' </summary>
     Function RunSP() As Boolean
         Dim bRunSP As Boolean = False
@@ -254,7 +254,7 @@ Public Class IM_rptColorSize51
             If Not (DataDetail Is Nothing) Then bRunSP = True
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
 
         Return bRunSP
