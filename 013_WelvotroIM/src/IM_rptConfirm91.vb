@@ -136,7 +136,7 @@ Public Class IM_rptConfirm91
             .ItemID = AP_ItemListed1.Text
             .ColorID = "%"
             .SizeID = "%"
-            .IsChecked = False
+            .IsChecked = AP_Option2Chk1.IsChecked
             .IsBranch = AP_Branch1.IsBranch
             ' Only the grid view sends IsReturn as True; pivot and print send False to the
             ' procedure.
