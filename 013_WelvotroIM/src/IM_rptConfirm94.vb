@@ -187,8 +187,8 @@ Public Class IM_rptConfirm94
 #End Region
 #Region "SQL"
     Private Function RunSP() As Boolean
-        ' Any exception or a Nothing result leaves the result False with no message, and Print
-        ' then stops quietly.
+        ' An exception is shown to the user and leaves the result False; a Nothing result leaves
+        ' the result False with no message, and Print then stops quietly.
         RunSP = False
         Try
             With JS_SVR
@@ -212,6 +212,7 @@ Public Class IM_rptConfirm94
             If DataList Is Nothing Then Exit Function
             RunSP = True
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
 
         End Try
     End Function
