@@ -125,8 +125,8 @@ Public Class IM_rptItemAged
 
         ' -----------------------------------------------Xử lý -------------------------------------------  
         DataDetail = New DataTable
-        ' RunSP returns False on any exception or when no table comes back. The run then ends
-        ' without a message and the grid keeps its old rows.
+        ' RunSP returns False on any exception or when no table comes back. An exception shows
+        ' its message; the run then ends and the grid keeps its old rows.
         If Not RunSP() Then Exit Sub
 
         ' -----------------------------------------------Kết xuất -------------------------------------------  
@@ -190,6 +190,7 @@ Public Class IM_rptItemAged
             End With
             If DataDetail IsNot Nothing Then RunSP = True
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
     End Function
 
