@@ -203,6 +203,7 @@ Public Class IM_rptItemCard
             End With
             If Not DataList Is Nothing Then bRunSP = True
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
 
         End Try
         Return bRunSP
