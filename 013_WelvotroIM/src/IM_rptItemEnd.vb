@@ -192,7 +192,7 @@ Public Class IM_rptItemEnd
 
     End Sub
     ''' <summary>
-    ''' Returns True only when a table came back. Any exception gives False and shows no message.
+    ''' Returns True only when a table came back. Any exception gives False and shows its message.
     ''' </summary>
     Function RunSP() As Boolean
         RunSP = False
@@ -218,6 +218,7 @@ Public Class IM_rptItemEnd
             End With
             If DataDetail IsNot Nothing Then RunSP = True
         Catch exp As Exception
+            MsgBox(exp.Message, MsgBoxStyle.Critical)
         End Try
     End Function
 #End Region
