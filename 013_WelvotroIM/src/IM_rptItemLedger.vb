@@ -229,7 +229,7 @@ Public Class IM_rptItemLedger
             ' A missing table counts as failure, and Print then shows nothing.
             If DataList Is Nothing = False Then _Return = True
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
         Return _Return
     End Function
