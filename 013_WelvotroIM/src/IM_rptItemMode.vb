@@ -176,6 +176,7 @@ Public Class IM_rptItemMode
             .OptionText = AP_Branch1.TextSelected & _
                           AP_TransListed.TextSelected & _
                           AP_ObjList1.TextSelected & _
+                          AP_IEModeList1.TextSelected & _
                           AP_AcctListed1.TextSelected & _
                           AP_StoreListed1.TextSelected & _
                           AP_ItemGrpListed1.TextSelected & _
@@ -229,8 +230,8 @@ Public Class IM_rptItemMode
     End Sub
 
     ''' <summary>
-    ''' Returns True only when the procedure gave back a table. An exception returns False, and
-    ''' Print then shows nothing.
+    ''' Returns True only when the procedure gave back a table. An exception shows its message and
+    ''' returns False, and Print then shows nothing else.
     ''' </summary>
     Public Function RunSP() As Boolean
 
@@ -264,7 +265,7 @@ Public Class IM_rptItemMode
             If DataDetail IsNot Nothing Then RunSP = True
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
 
     End Function
