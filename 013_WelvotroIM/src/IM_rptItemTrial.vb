@@ -315,7 +315,7 @@ Public Class IM_rptItemTrial
             End With
             If DataDetail IsNot Nothing Then RunSP = True
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
     End Function
 
