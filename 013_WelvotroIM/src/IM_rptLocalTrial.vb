@@ -216,8 +216,8 @@ Public Class IM_rptLocalTrial : Inherits Libs.JS_Form
     End Sub
 
     ''' <summary>
-    ''' Returns False when the procedure throws or returns no table. The exception is swallowed, so
-    ''' Print stops without a message.
+    ''' Returns False when the procedure throws or returns no table. An exception is shown to the
+    ''' user before Print stops.
     ''' </summary>
     Public Function RunSP() As Boolean
         Dim _iReturn As Boolean = False
@@ -239,6 +239,7 @@ Public Class IM_rptLocalTrial : Inherits Libs.JS_Form
             End With
             If (DataDetail IsNot Nothing) Then : _iReturn = True : End If
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
         Return _iReturn
     End Function
