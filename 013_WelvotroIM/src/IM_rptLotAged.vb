@@ -55,7 +55,7 @@ Public Class IM_rptLotAged
             .Caption = "Đơn vị tính 2"
             .VisibleIndex = 4
             .Columns.Add(dgbGrid.Columns("UM2Name"))
-            .Columns.Add(dgbGrid.Columns("DQtyUM1"))
+            .Columns.Add(dgbGrid.Columns("DQtyUM2"))
             .Columns.Add(dgbGrid.Columns("DCostUM2"))
         End With
 
@@ -155,8 +155,8 @@ Public Class IM_rptLotAged
     End Sub
 
     ''' <summary>
-    ''' Returns True only when a table comes back; any exception ends in False with nothing
-    ''' reported.
+    ''' Returns True only when a table comes back; any exception is shown to the user and ends
+    ''' in False.
     ''' </summary>
     Public Function RunSP() As Boolean
         RunSP = False
@@ -185,6 +185,7 @@ Public Class IM_rptLotAged
 
             If Not DataDetail Is Nothing Then RunSP = True
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
 
         End Try
     End Function
