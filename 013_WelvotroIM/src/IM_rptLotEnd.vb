@@ -183,8 +183,7 @@ Public Class IM_rptLotEnd
 
     End Sub
     ''' <summary>
-    ''' Any exception is swallowed and returns False, so Print shows nothing and no message is
-    ''' raised here.
+    ''' Any exception shows its message and returns False, so Print shows nothing.
     ''' </summary>
     Private Function RunSP() As Boolean
         RunSP = False
@@ -212,6 +211,7 @@ Public Class IM_rptLotEnd
             If DataList Is Nothing Then Exit Function
             RunSP = True
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
             Exit Function
         End Try
     End Function
