@@ -169,8 +169,8 @@ Public Class IM_rptLotJournal
             .OptionText = AP_Branch1.TextSelected & AP_ObjList1.TextSelected & AP_AcctListed1.TextSelected & AP_StoreListed1.TextSelected & AP_ItemGrpListed1.TextSelected & AP_ItemListed1.TextSelected & AP_LotList1.TextSelected
         End With
 
-        ' RunSP returns False on a Nothing result or any exception, and Print then ends with no
-        ' message.
+        ' RunSP returns False on a Nothing result or any exception, and Print then ends; an
+        ' exception is shown to the user first.
         If RunSP() = False Then Exit Sub
         Select Case _iReturn
             Case 2
@@ -221,6 +221,7 @@ Public Class IM_rptLotJournal
             End With
             If DataList IsNot Nothing Then RunSP = True
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
     End Function
 End Class
