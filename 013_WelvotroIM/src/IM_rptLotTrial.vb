@@ -171,7 +171,7 @@ Public Class IM_rptLotTrial
 
         End With
 
-        ' When the query fails, nothing is shown and no message is given.
+        ' When the query fails, nothing is shown.
         If RunSP() = False Then Exit Sub
 
 
@@ -206,7 +206,7 @@ Public Class IM_rptLotTrial
 
     End Sub
     ''' <summary>
-    ''' Returns False on any exception, which is swallowed, and also when no table comes back. An
+    ''' Returns False on any exception, which is shown to the user, and also when no table comes back. An
     ''' empty table still counts as success.
     ''' </summary>
     Private Function RunSP() As Boolean
@@ -237,7 +237,7 @@ Public Class IM_rptLotTrial
             End With
             If Not DataList Is Nothing Then Str = True
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
         Return Str
 
