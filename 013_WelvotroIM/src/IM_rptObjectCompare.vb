@@ -162,10 +162,11 @@ Public Class IM_rptObjectCompare
                 .SqlParaAdd("@OutputName", JS_Common.JS_OutputName)
                 DataList = .ReturnDataTable()
             End With
-            ' Returns True only when a table came back. Any exception also yields False, so Print
-            ' stops without showing anything.
+            ' Returns True only when a table came back. Any exception is reported and also yields
+            ' False, so Print stops without showing the report.
             If DataList IsNot Nothing Then _Return = True
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
         Return _Return
     End Function
