@@ -164,9 +164,10 @@ Public Class IM_rptObjectEnd
             End With
 
             ' The caller stops on False, which happens when no table comes back or any error is
-            ' raised. The error is dropped without a message.
+            ' raised. The error is shown to the user in a message.
             If Not DataList Is Nothing Then RunSP = True
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
     End Function
 End Class
