@@ -171,10 +171,11 @@ Public Class IM_rptObjectTrial
                 .SqlParaAdd("@OutputName", JS_OutputName)
                 DataList = .ReturnDataTable()
             End With
-            ' A thrown exception is swallowed here, so RunSP returns False both on error and when
-            ' no table comes back, and Print then stops without showing anything.
+            ' A thrown exception is shown to the user here; RunSP returns False both on error and
+            ' when no table comes back, and Print then stops without showing anything.
             If Not DataList Is Nothing Then Return True
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
     End Function
 
