@@ -456,7 +456,7 @@ Public Class BM_frmSales
         ' The flyout must not close on the outer click that the modal pick dialog causes; this is
         ' restored at the end.
         flpTools.Options.CloseOnOuterClick = False
-        Dim _Chil As New AP_frmPrintListed
+        Using _Chil As New AP_frmPrintListed
         With _Chil
             .Listed.MenuID = MenuAllow.MenuID
             .Listed.IsMultiSelect = True
@@ -509,6 +509,7 @@ Public Class BM_frmSales
                 Next
             End If
         End With
+        End Using
         flpTools.Options.CloseOnOuterClick = True
     End Sub
 End Class
