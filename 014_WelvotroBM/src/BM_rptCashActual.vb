@@ -65,8 +65,8 @@ Public Class BM_rptCashActual
             .iFilter = DateDiff(DateInterval.Month, .Date1, .Date2) + 1
         End With
 
-        ' RunSP returns False when the call throws or yields Nothing, and the exception is
-        ' swallowed, so the user sees no output and no message.
+        ' RunSP returns False when the call throws or yields Nothing; a thrown exception is
+        ' shown to the user as a message, and no output is produced.
         If RunSP() Then
             Select Case _iReturn
                 Case 2 '=> Grid
@@ -119,7 +119,7 @@ Public Class BM_rptCashActual
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 
