@@ -106,10 +106,10 @@ Exit_:
                 DataList = .ReturnDataTable
             End With
             ' A Nothing result or any exception leaves this False, so Print stops without showing
-            ' anything.
+            ' the report. An exception shows its message first.
             If DataList IsNot Nothing Then RunSP = True
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 #End Region
