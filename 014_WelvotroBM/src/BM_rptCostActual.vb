@@ -136,11 +136,12 @@ Public Class BM_rptCostActual
                 Me.DataList = .ReturnDataTable
             End With
             ' An exception or a Nothing table leaves bRunSP False, so Print stops without showing
-            ' anything.
+            ' a report or grid. An exception shows its message first.
             If Not DataList Is Nothing Then
                 bRunSP = True
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return bRunSP
     End Function
