@@ -106,7 +106,7 @@ Public Class BM_rptCostBudget
     End Sub
     Private Function RunSP() As Boolean
         ' Any exception, or a Nothing table, leaves False, so Print stops without showing
-        ' anything.
+        ' the report.
         RunSP = False
         Try
             With JS_SVR
@@ -127,6 +127,7 @@ Public Class BM_rptCostBudget
 
             If DataList IsNot Nothing Then RunSP = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 End Class
