@@ -82,8 +82,8 @@ Public Class BM_rptSalesActual
         End With
 
         DataDetail = New DataTable
-        ' A False result means the procedure threw or returned no table. Print then stops without
-        ' a message, and the grid keeps its earlier data.
+        ' A False result means the procedure threw (its error is shown) or returned no table. Print
+        ' then stops, and the grid keeps its earlier data.
         If RunSP() = False Then Return
 
         Select Case _iReturn
@@ -146,6 +146,7 @@ Public Class BM_rptSalesActual
                 iReturn = True
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return iReturn
     End Function
