@@ -103,8 +103,8 @@ Public Class BM_rptSalesBudget
         End Select
     End Sub
     ''' <summary>
-    ''' Returns False when the procedure returns Nothing or throws; the exception is swallowed, so
-    ''' the caller just stops without showing anything.
+    ''' Returns False when the procedure returns Nothing or throws; when it throws, the error message
+    ''' is shown before the caller stops.
     ''' </summary>
     Public Function RunSP() As Boolean
         Dim _value As Boolean
@@ -128,6 +128,7 @@ Public Class BM_rptSalesBudget
                 _value = True
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return _value
     End Function
