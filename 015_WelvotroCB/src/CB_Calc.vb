@@ -122,10 +122,11 @@ Public Class CB_Calc
                 'Action_Type VatID, OrglAmt1, BaseAmt1
                 _VatCalc.VatCalc(True)
                 _Row("BaseAmt1") = _VatCalc.AmtBefVat
-                ' The VAT amount goes unconverted into both OrglAmt2 and BaseAmt2.
+                ' The VAT amount goes into BaseAmt2, and CalcAmt2 converts it into OrglAmt2.
                 _Row("OrglAmt2") = _VatCalc.AmtVat
                 _Row("BaseAmt2") = _VatCalc.AmtVat
                 _Row("BaseAmt") = _VatCalc.AmtAftVat
+                CalcAmt2(_Row, "BaseAmt2")
             Case "OrglAmt2", "BaseAmt2"
                 '    Neu go vat truc tiep lai, ma OrglID khac VND thi no khong tu dong tinh duoc,
                 '    ma chi dien OrglAmt roi tu dong tra ket qua VatAmt la 0 mat roi. vi vay o buoi nay ko can kiem tra VATID phai = "" nua
