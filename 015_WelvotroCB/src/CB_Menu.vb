@@ -78,7 +78,7 @@ Public Module CB_Menu
                 ' A form that fails to build or read ends up in the empty Catch, and the scan
                 ' moves on to the next type.
                 Try
-                    Dim _Form As Libs.JS_Form = TryCast(Activator.CreateInstance(Type.GetType(_Type.FullName)), Libs.JS_Form)
+                    Using _Form As Libs.JS_Form = TryCast(Activator.CreateInstance(Type.GetType(_Type.FullName)), Libs.JS_Form)
                     With _Form.Lang
                         .GetText(_Form)
                         ' A failed delete or save ends the whole scan, so no later form is
@@ -87,6 +87,7 @@ Public Module CB_Menu
                         If .LangSave() <> True Then Return
                     End With
                     _Form.Close()
+                    End Using
                 Catch ex As Exception
                 End Try
             End If
