@@ -77,7 +77,7 @@ Public Class CB_frmEvaluate
                 ' Numbering runs only after every check passes and after EvaCalc has set
                 ' Trans.TransID. The series therefore follows the receipt/payment type as well as
                 ' the date, branch, iData and bank account.
-                SetAutoID()
+                If Trans.IsAuto = True Then SetAutoID()
                 If JS_ErrorValidate(txtDocumentID, "") = True Then
                     BefSave = False
                 ElseIf List.ListExists() = True Then
