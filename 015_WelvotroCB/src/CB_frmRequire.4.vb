@@ -98,6 +98,7 @@ L0:
     End Sub
     Private Sub dgvDetail_ShowingEditor(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles dgvDetail.ShowingEditor
         Dim Row As DataRow = dgvDetail.GetDataRow(dgvDetail.FocusedRowHandle)
+        If Row Is Nothing Then Exit Sub
         ' Lines with iLocked 2 or higher cannot be edited. Lines with 0 or 1 can.
         If Row("iLocked") >= 2 Then
             e.Cancel = True
