@@ -247,8 +247,8 @@ SaveExit:
             .OptionsSelection.MultiSelect = True
             .OptionsSelection.MultiSelectMode = GridMultiSelectMode.CellSelect
             ' Sorting is disabled so grid row order stays the same as DetailData row order.
-            ' DetailAddRow compares the focused handle with RowCount - 1, and AddRow and
-            ' AutoCellFill read Rows(Count - 2) as the previous line.
+            ' DetailAddRow compares the focused handle with RowCount - 1, AddRow reads
+            ' Rows(Count - 2) as the previous line, and AutoCellFill reads the row above the focused one.
             .OptionsCustomization.AllowSort = False
         End With
 
@@ -416,8 +416,8 @@ SaveExit:
         ' AndAlso binds tighter than OrElse, so this reads (Debit = 0 AndAlso Credit = 0)
         ' OrElse no account. A row with amounts but no account is still filled.
         If Debit = 0 AndAlso Credit = 0 OrElse Row.Item("AccountID").Equals("") Then
-            If List.DetailData.Rows.Count > 1 Then
-                Dim PreRow As DataRow = List.DetailData.Rows(List.DetailData.Rows.Count - 2)
+            If Me.dgvDetail.FocusedRowHandle > 0 Then
+                Dim PreRow As DataRow = Me.dgvDetail.GetDataRow(Me.dgvDetail.FocusedRowHandle - 1)
                 ' If the previous line carries a VAT code, this line becomes its VAT line. It
                 ' takes VatAcctID and BaseAmtVat, on the same side as the previous line's
                 ' debit or credit, and skips the balancing below.
@@ -434,9 +434,9 @@ SaveExit:
             End If
 
             Me.dgvDetail.UpdateTotalSummary()
-            Debit = CType(Me.dgvDetail.Columns("Debit").SummaryItem.SummaryValue, Decimal)
-            Credit = CType(Me.dgvDetail.Columns("Credit").SummaryItem.SummaryValue, Decimal)
-            ' This puts the gap between the column totals on the opposite side. With totals of
+            Debit = CType(Me.dgvDetail.Columns("Debit").SummaryItem.SummaryValue, Decimal) - CDec(Row.Item("Debit"))
+            Credit = CType(Me.dgvDetail.Columns("Credit").SummaryItem.SummaryValue, Decimal) - CDec(Row.Item("Credit"))
+            ' This puts the gap between the other rows' column totals on the opposite side. With totals of
             ' Debit 1,000,000 and Credit 0, the row becomes Credit 1,000,000. When the totals
             ' are equal, the row is left unchanged.
             If (Debit > Credit) Then
