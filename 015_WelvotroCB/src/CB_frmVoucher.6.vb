@@ -341,7 +341,7 @@ Partial Public Class CB_frmVoucher
     Private Sub JS_ActionBar1_ClickUndo(Sender As Object, e As EventArgs) Handles JS_ActionBar1.ClickUndo
         Select Case iStatus
             Case 2
-                If List.ListCount() >= 1 Then iStatus = 1 Else iStatus = 0
+                If List.ListCount() > 1 Then iStatus = 1 Else iStatus = 0
                 List.ListBind.RemoveAt(JS_ActionBar1.Position)
                 List.ListData.AcceptChanges()
             Case 3
@@ -506,6 +506,7 @@ Partial Public Class CB_frmVoucher
     Private Sub btnBal_Click(sender As Object, e As EventArgs) Handles btnBal.Click
         flpTools.Options.CloseOnOuterClick = False : Dim Bal As New CB_frmInstantBal With {.BranchID = cmbBranchID.Text}
         Bal.ShowDialog()
+        flpTools.Options.CloseOnOuterClick = True
     End Sub
 
     Private Sub btnExcel_Click(sender As Object, e As EventArgs) Handles btnExcel.Click
