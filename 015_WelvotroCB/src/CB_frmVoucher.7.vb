@@ -11,7 +11,8 @@ Partial Public Class CB_frmVoucher
         ' Keeps the flyout open while the modal debt picker has focus, since clicks in that dialog
         ' count as outer clicks. Restored at the end.
         flpTools.Options.CloseOnOuterClick = False
-        With New AP_frmDebtBal
+        Using frmDebtBal As New AP_frmDebtBal
+        With frmDebtBal
             .TransID = MenuAllow.MenuID
             .BranchID = cmbBranchID.Text
             .iData = cmbiData.Text
@@ -37,6 +38,7 @@ Partial Public Class CB_frmVoucher
                 JS_WaitFormClose()
             End If
         End With
+        End Using
         flpTools.Options.CloseOnOuterClick = True
     End Sub
 
