@@ -115,14 +115,19 @@ Public Class CB_frmVoucherGPR : Inherits Libs.JS_Form
             End With
       End Function
       ''' <summary>
-      ''' Only tab 1 requires at least one selected row. Any other value always passes, so an empty
-      ''' detail selection still reaches DetailSaved.
+      ''' Tab 1 requires at least one selected request and tab 2 at least one selected detail row.
+      ''' Any other value always passes.
       ''' </summary>
       Private Function BefSave(ByVal iTab As Byte) As Boolean
             JS_PrintBar1.Msg = ""
 
             If iTab = 1 Then
                   If Not dgvList.GetSelectedRows.Count > 0 Then
+                        JS_PrintBar1.Msg = "Anh/Chị phải chọn ít nhất 1 dòng."
+                        Return False
+                  End If
+            ElseIf iTab = 2 Then
+                  If Not dgvItem.GetSelectedRows.Count > 0 Then
                         JS_PrintBar1.Msg = "Anh/Chị phải chọn ít nhất 1 dòng."
                         Return False
                   End If
