@@ -205,6 +205,7 @@ Public Class CB_rptDPTrial : Inherits JS_Form
             End With
             If Not DataDetail Is Nothing Then RunSP = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 
