@@ -115,11 +115,11 @@ Public Class CB_rptDRTrial
                 .SqlParaAdd("@OutputName", JS_OutputName)
                 DataDetail = .ReturnDataTable()
             End With
-            ' Any exception is caught and leaves the result False, so Print stops without output
-            ' or message.
+            ' Any exception is caught, shown to the user and leaves the result False, so Print
+            ' stops without output.
             If Not DataDetail Is Nothing Then RunSP = True
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 
