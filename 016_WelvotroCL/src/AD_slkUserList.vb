@@ -74,7 +74,7 @@ Public Class AD_slkUserList
    End Sub
 
    Private Sub ShowFind()
-      Dim frm As New AP.AP_frmPrintList
+      Using frm As New AP.AP_frmPrintList
       With frm
          .Listed.IsMultiSelect = False
          .Listed.ListID = MenuID
@@ -92,5 +92,6 @@ Public Class AD_slkUserList
             End If
          End If
       End With
+      End Using
    End Sub
 End Class
