@@ -108,6 +108,7 @@ Public Class CL_cmbZoneList
                     ComboX.EditValue = .EntryID
                 End If
             End If
+            .Dispose()
         End With
     End Sub
     Private Sub ShowAdd()
@@ -136,6 +137,7 @@ Public Class CL_cmbZoneList
                 End If
 
             End If
+            .Dispose()
         End With
         menAdd = Nothing
     End Sub
