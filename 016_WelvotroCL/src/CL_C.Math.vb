@@ -192,12 +192,12 @@ Public Class CL_frmSignal
             ' Undoing an add drops the new row from the binding and commits, so nothing stays
             ' pending.
             Case 2
+                List.ListBind.RemoveAt(JS_ActionBar1.Position)
+                List.ListData.AcceptChanges()
                 If List.ListCount < 1 Then
                     iStatus = 0
                 Else : iStatus = 1
                 End If
-                List.ListBind.RemoveAt(JS_ActionBar1.Position)
-                List.ListData.AcceptChanges()
             Case 3
                 iStatus = 1
                 ' Undoing an edit discards every uncommitted change in the data.
