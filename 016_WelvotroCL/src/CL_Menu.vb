@@ -98,6 +98,7 @@ Public Module CL_Menu
             If tp.BaseType = GetType(JS_Form) Then
                 ' Any exception while creating or processing a form skips that type silently and
                 ' moves on to the next.
+                curfm = Nothing
                 Try
                     curfm = TryCast(System.Activator.CreateInstance(System.Type.GetType(tp.FullName)), JS_Form)
                     curLang = curfm.Lang
@@ -111,6 +112,8 @@ Public Module CL_Menu
                     curfm.Close()
                 Catch ex As Exception
 
+                Finally
+                    If curfm IsNot Nothing Then curfm.Dispose()
                 End Try
             End If
         Next
