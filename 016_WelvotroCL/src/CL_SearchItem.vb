@@ -150,6 +150,7 @@ Public Class CL_slkItemSize
 
             End If
         End With
+        oFrm.Dispose()
     End Sub
 End Class
 Public Class CL_slkItemAbc
@@ -274,6 +275,7 @@ Public Class CL_slkItemAbc
 
             End If
         End With
+        oFrm.Dispose()
     End Sub
 
 End Class
@@ -394,6 +396,7 @@ Public Class CL_slkItemSeries
 
             End If
         End With
+        oFrm.Dispose()
     End Sub
 End Class
 Public Class CL_slkItemPlan
@@ -505,5 +508,6 @@ Public Class CL_slkItemPlan
 
             End If
         End With
+        oFrm.Dispose()
     End Sub
 End Class
