@@ -68,15 +68,16 @@ Public Class CL_clsAutoText
 
     Public Function DataSave() As Boolean
         Dim Pos = ListBind.Position
+        Dim CR = DirectCast(ListBind(Pos), DataRowView).Row
         With JS_SVR
             .SqlCmdType = CommandType.StoredProcedure
             .SqlText = "CL_spAutoText_Save"
             .SqlParaClear()
 
             .SqlParaAdd("@AutoText", AutoText)
-            .SqlParaAdd("@RowID", ListData.Rows(Pos).Item("RowID"))
-            .SqlParaAdd("@ListID", ListData.Rows(Pos).Item("ListID"))
-            .SqlParaAdd("@ListName", ListData.Rows(Pos).Item("ListName"))
+            .SqlParaAdd("@RowID", CR.Item("RowID"))
+            .SqlParaAdd("@ListID", CR.Item("ListID"))
+            .SqlParaAdd("@ListName", CR.Item("ListName"))
 
             Return .ExecNonQuery
         End With
