@@ -170,7 +170,7 @@ Public Class CL_clsPRTypeList
             _TempData = .ReturnDataTable
         End With
 
-        If _TempData.Rows.Count > 0 Then
+        If _TempData IsNot Nothing AndAlso _TempData.Rows.Count > 0 Then
             ListExists = True
         End If
 
@@ -198,7 +198,7 @@ Public Class CL_clsPRTypeList
     Public Function ListPosition() As DataRow
         Dim _Row As DataRow
 
-        If ListData.Rows.Count <= 0 Then
+        If ListData.Rows.Count <= 0 OrElse ListBind.Position < 0 Then
             _Row = ListData.NewRow()
         Else
             _Row = CType(ListBind.Current, DataRowView).Row
