@@ -124,12 +124,12 @@ Public Class CL_clsPaymentList
 		Next
 	End Sub
 	''' <summary>
-	''' With no rows, this returns a new row that is never added to the table. A row at the position
+	''' With no rows or no current position, this returns a new row that is never added to the table. A row at the position
 	''' that is Deleted or Detached triggers AcceptChanges, which drops deleted rows, and then the
 	''' lookup is repeated.
 	''' </summary>
 	Public Function ListPosition() As DataRow
-		If ListData.Rows.Count > 0 Then
+		If ListData.Rows.Count > 0 AndAlso ListBind.Position >= 0 Then
 			Dim _row As DataRow = CType(ListBind.Current, DataRowView).Row
 			If _row.RowState = DataRowState.Deleted OrElse _row.RowState = DataRowState.Detached Then
 				ListData.AcceptChanges()
