@@ -136,9 +136,9 @@ Public Class CL_clsVatList
         Next
     End Sub
     Public Function ListPosition() As DataRow
-        ' With no rows, returns a new row that is not in the table, so callers never receive
-        ' Nothing.
-        If ListData.Rows.Count <= 0 Then Return ListData.NewRow()
+        ' With no rows, or no current position, returns a new row that is not in the table, so
+        ' callers never receive Nothing.
+        If ListData.Rows.Count <= 0 OrElse ListBind.Position < 0 Then Return ListData.NewRow()
 
         Dim row As DataRow = CType(ListBind.Current, DataRowView).Row
         If row.RowState = DataRowState.Deleted Or row.RowState = DataRowState.Detached Then
