@@ -116,7 +116,7 @@ Public Class CL_clsZoneList
     End Sub
     Public Function ListPosition() As DataRow
         ' An empty table yields a detached new row rather than Nothing.
-        If ListData.Rows.Count <= 0 Then Return ListData.NewRow()
+        If ListData.Rows.Count <= 0 OrElse ListBind.Position < 0 Then Return ListData.NewRow()
 
         Dim row As DataRow = CType(ListBind.Current, DataRowView).Row
         If row.RowState = DataRowState.Deleted Or row.RowState = DataRowState.Detached Then
