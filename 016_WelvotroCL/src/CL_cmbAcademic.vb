@@ -107,7 +107,7 @@ Public Class CL_cmbAcademic
             End If
         End With
         '找資料
-        Dim frm As New CL_frmSexList
+        Dim frm As New CL_frmAcademic
         With frm
             .MenuAllow = MenuAllow
             If .ShowDialog() = System.Windows.Forms.DialogResult.OK Then
