@@ -94,6 +94,7 @@ Public Class CL_cmbItemSeries
                     End If
                 End If
             End With
+            frm.Dispose()
         End With
     End Sub
     Private Sub ShowFind()
@@ -116,6 +117,7 @@ Public Class CL_cmbItemSeries
                 End If
             End If
         End With
+        frm.Dispose()
     End Sub
 End Class
 
