@@ -78,6 +78,7 @@ Public Class CL_frmAuto
 
             End If
         End With
+        _frmAutoText.Dispose()
     End Sub
 
     Private Sub DataFind(ByVal _Where As String)
