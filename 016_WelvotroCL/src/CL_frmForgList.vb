@@ -171,7 +171,7 @@ Public Class CL_frmForgList
         ' Status 2 is set by add and copy, and 3 by edit.
         Select Case iStatus
             Case 2
-                If List.ListCount >= 1 Then
+                If List.ListCount > 1 Then
                     iStatus = 1
                 Else
                     iStatus = 0
