@@ -233,7 +233,7 @@ Partial Public Class CL_frmItemList
         ' 12 and Factor3 = 10 fails, and 12 with 12 passes.
         If cmbUMID2.Text.Equals(cmbUMID3.Text) Then
             If Not nudFactor1.Value = nudFactor3.Value Then
-                JS_Common.JS_ErrorPro.SetIconAlignment(nudFactor3, ErrorIconAlignment.MiddleLeft)
+                JS_Common.JS_ErrorPro.SetIconAlignment(nudFactor1, ErrorIconAlignment.MiddleLeft)
                 JS_Common.JS_ErrorPro.SetIconAlignment(nudFactor3, ErrorIconAlignment.MiddleLeft)
                 JS_Common.JS_ErrorPro.SetError(nudFactor1, "ĐVT2 = ĐVT3 nhưng Hệ số (1->2) <> Hệ số (1->3).")
                 JS_Common.JS_ErrorPro.SetError(nudFactor3, "ĐVT2 = ĐVT3 nhưng Hệ số (1->2) <> Hệ số (1->3).")
@@ -244,7 +244,7 @@ Partial Public Class CL_frmItemList
         ' Unit 2 equal to the trading unit ties Factor1 to Factor.
         If cmbUMID2.Text.Equals(cmbUMID.Text) Then
             If Not nudFactor1.Value = nudFactor.Value Then
-                JS_Common.JS_ErrorPro.SetIconAlignment(nudFactor, ErrorIconAlignment.MiddleLeft)
+                JS_Common.JS_ErrorPro.SetIconAlignment(nudFactor1, ErrorIconAlignment.MiddleLeft)
                 JS_Common.JS_ErrorPro.SetIconAlignment(nudFactor, ErrorIconAlignment.MiddleLeft)
                 JS_Common.JS_ErrorPro.SetError(nudFactor, "ĐVT2 = ĐVT mua bán nhưng Hệ số (1->2) <> Hệ số (1->0).")
                 JS_Common.JS_ErrorPro.SetError(nudFactor1, "ĐVT2 = ĐVT mua bán nhưng Hệ số (1->2) <> Hệ số (1->0).")
@@ -254,7 +254,7 @@ Partial Public Class CL_frmItemList
         ' Unit 3 equal to the trading unit ties Factor3 to Factor.
         If cmbUMID3.Text.Equals(cmbUMID.Text) Then
             If Not nudFactor3.Value = nudFactor.Value Then
-                JS_Common.JS_ErrorPro.SetIconAlignment(nudFactor, ErrorIconAlignment.MiddleLeft)
+                JS_Common.JS_ErrorPro.SetIconAlignment(nudFactor3, ErrorIconAlignment.MiddleLeft)
                 JS_Common.JS_ErrorPro.SetIconAlignment(nudFactor, ErrorIconAlignment.MiddleLeft)
                 JS_Common.JS_ErrorPro.SetError(nudFactor, "ĐVT3 = ĐVT mua bán nhưng Hệ số (1->3) <> Hệ số (1->0).")
                 JS_Common.JS_ErrorPro.SetError(nudFactor3, "ĐVT3 = ĐVT mua bán nhưng Hệ số (1->3) <> Hệ số (1->0).")
