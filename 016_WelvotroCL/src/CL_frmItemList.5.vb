@@ -480,7 +480,6 @@ Partial Public Class CL_frmItemList
                     Dim dr1 As DataRow = dgbList.GetDataRow(dgbList.GetSelectedRows(i))
                     Dim dr2 As DataRow = cls.DataAdd()
                     dr2("ItemID") = dr1("ItemID")
-                    cls.DataAdd()
                 Next
                 If cls.DataSave Then Func.AP_ShowItemBal(cls.SessionID, MenuAllow.MenuID)
                 cls = Nothing
