@@ -5,6 +5,8 @@ Public Class CL_frmItemPic : Inherits Libs.JS_Form
 
     Public Property List As CL_clsItemPic = New CL_clsItemPic
 
+    Private _Browsed As Image
+
 #Region "PRIVATE"
     'List
     Private Sub DataLoad()
@@ -49,7 +51,10 @@ Public Class CL_frmItemPic : Inherits Libs.JS_Form
 
             If .ShowDialog = DialogResult.OK Then
                 If .FileName <> "" Then
-                    picColor.Image = Image.FromFile(.FileName)
+                    Dim _Old As Image = picColor.Image
+                    picColor.Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(.FileName)))
+                    If _Old IsNot Nothing AndAlso _Old Is _Browsed Then _Old.Dispose()
+                    _Browsed = picColor.Image
                 End If
             End If
         End With
