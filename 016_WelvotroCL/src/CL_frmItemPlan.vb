@@ -83,7 +83,7 @@ Public Class CL_frmItemPlan
 
             ' The unit must equal the UMID column of the chosen machine category row. An empty
             ' category skips this check, and the duplicate check runs only once the units match.
-            If Not cmbMacCateID.Text.Equals("") AndAlso Not cmbMacCateID.GetColumnValue("UMID").Equals(cmbUMID.Text) Then
+            If Not cmbMacCateID.Text.Equals("") AndAlso Not Object.Equals(cmbMacCateID.GetColumnValue("UMID"), cmbUMID.Text) Then
                 JS_ErrorPro.SetIconAlignment(cmbUMID, ErrorIconAlignment.MiddleLeft)
                 JS_ErrorPro.SetError(cmbUMID, "Anh/Chị chọn Đvt không khớp với Đvt đo năng suất của Phân loại máy.")
             ElseIf List.ListExists Then
