@@ -107,6 +107,7 @@ Public Class CL_frmItemPro
     End Sub
     Private Sub dgvDetail_RowCellClick(sender As Object, e As DevExpress.XtraGrid.Views.Grid.RowCellClickEventArgs) Handles dgvDetail.RowCellClick
         If e.Clicks > 1 Then
+            If JS_ActionBar1.EditEnable = False Then Exit Sub
             With New CL_frmItemProV
                 .List = List
                 If .ShowDialog(Me) = DialogResult.OK Then DetailLoad()
