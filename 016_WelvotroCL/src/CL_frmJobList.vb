@@ -136,6 +136,7 @@ Public Class CL_frmJobList
             .MaxLen = txtJobID.Properties.MaxLength
             If .ShowDialog = Windows.Forms.DialogResult.OK Then txtJobID.Text = .ID2
         End With
+        f.Dispose()
     End Sub
 
 #End Region
