@@ -96,8 +96,8 @@ Public Class CL_frmObjectDepart
             JS_ErrorPro.SetError(nudEmpMax, "Số tối ưu phải <= Số tối đa.")
             Return False
         ElseIf nudEmpAVG.Value < nudEmpMin.Value AndAlso nudEmpAVG.Value > 0 Then
-            JS_ErrorPro.SetIconAlignment(nudEmpMax, ErrorIconAlignment.MiddleLeft)
-            JS_ErrorPro.SetError(nudEmpMax, "Số tối ưu phải >= Số tối thiểu.")
+            JS_ErrorPro.SetIconAlignment(nudEmpAVG, ErrorIconAlignment.MiddleLeft)
+            JS_ErrorPro.SetError(nudEmpAVG, "Số tối ưu phải >= Số tối thiểu.")
             Return False
         Else
             Return True
