@@ -209,7 +209,7 @@ Public Class CL_frmPMStage
     End Sub
 
     Private Sub btnID_Click(sender As Object, e As EventArgs) Handles btnID.Click
-        Dim f As New AP.CL_frmReID
+        Using f As New AP.CL_frmReID
         With f
             .CLID = MenuAllow.MenuID
             .CLName = Text
@@ -220,6 +220,7 @@ Public Class CL_frmPMStage
                 txtStageID.Text = .ID2
             End If
         End With
+        End Using
     End Sub
 #End Region
 
