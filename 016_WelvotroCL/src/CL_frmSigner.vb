@@ -99,19 +99,19 @@ Public Class CL_frmSigner
             With dtR
                 .ClearErrors()
 
-                ' Only an empty string is flagged; a DBNull cell does not equal "".
-                If .Item("SignID").Equals("") Then
+                ' An empty string or a DBNull cell is flagged.
+                If .Item("SignID").ToString.Equals("") Then
                     .SetColumnError("SignID", "Ô (Cell) này bắt buộc nhập.")
                     ' A hidden required column is shown again so its error can be seen.
                     dgvList.Columns("SignID").Visible = True
                 End If
 
-                If .Item("SGSigner").Equals("") Then
+                If .Item("SGSigner").ToString.Equals("") Then
                     .SetColumnError("SGSigner", "Ô (Cell) này bắt buộc nhập.")
                     dgvList.Columns("SGSigner").Visible = True
                 End If
 
-                If .Item("SGTitle").Equals("") Then
+                If .Item("SGTitle").ToString.Equals("") Then
                     .SetColumnError("SGTitle", "Ô (Cell) này bắt buộc nhập.")
                     dgvList.Columns("SGTitle").Visible = True
                 End If
