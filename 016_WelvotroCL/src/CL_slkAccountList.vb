@@ -89,5 +89,6 @@ Public Class CL_slkAccountList
             End If
          End If
       End With
+      frm.Dispose()
    End Sub
 End Class
