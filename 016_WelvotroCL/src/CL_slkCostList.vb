@@ -85,9 +85,10 @@ Public Class CL_slkCostList
       Else
          If SearchX.IsRefresh Then Exit Sub
       End If
-      ' DataLoad replaces JS_dtCost but does not rebind, so the control keeps the table it was
-      ' given in DataSet.
+      ' DataLoad replaces JS_dtCost but does not rebind, so the new table is passed to DataSet
+      ' again.
       Call DataLoad()
+      DataSet(JS_dtCost)
       If Search Is Nothing = False Then
          Search.IsRefresh = True
       Else
@@ -96,7 +97,7 @@ Public Class CL_slkCostList
    End Sub
 
    Private Sub ShowFind()
-      Dim frm As New AP.AP_frmPrintList
+      Using frm As New AP.AP_frmPrintList
       With frm
          .Listed.IsMultiSelect = False
          .Listed.ListID = MenuID
@@ -110,5 +111,6 @@ Public Class CL_slkCostList
             End If
          End If
       End With
+      End Using
    End Sub
 End Class
