@@ -110,6 +110,7 @@ Public Class CL_slkJobTitle
                     Search.Text = .EntryID
                 End If
             End If
+            .Dispose()
         End With
     End Sub
 End Class
@@ -198,6 +199,7 @@ Public Class EM_slkMacCate
                     Search.Text = .EntryID
                 End If
             End If
+            .Dispose()
         End With
     End Sub
 End Class
@@ -285,6 +287,7 @@ Public Class EM_slkModel
                     Search.Text = .EntryID
                 End If
             End If
+            .Dispose()
         End With
     End Sub
 End Class
@@ -421,6 +424,7 @@ Public Class EM_slkProdLine
                     Search.Text = .EntryID
                 End If
             End If
+            .Dispose()
         End With
     End Sub
 End Class
