@@ -93,8 +93,9 @@ Public Class CL_slkLocalList
             If SearchX.IsRefresh = True Then Exit Sub
         End If
 
-        ' Replaces JS_dtLocal with a new table; boxes keep whatever table DataSet gave them.
+        ' Replaces JS_dtLocal with a new table and rebinds this box to it.
         Call DataLoad()
+        Call DataSet(JS_Common.JS_dtLocal)
 
         If Search IsNot Nothing Then
             Search.IsRefresh = True
@@ -114,7 +115,8 @@ Public Class CL_slkLocalList
     End Sub
 
     Private Sub ShowFind()
-        With New AP_frmPrintList
+        Using frm As New AP_frmPrintList
+        With frm
             .Listed.IsMultiSelect = False
             .Listed.ListID = MenuID
             .Listed.FilterID = MenuID
@@ -127,6 +129,7 @@ Public Class CL_slkLocalList
                 End If
             End If
         End With
+        End Using
     End Sub
 #End Region
 
