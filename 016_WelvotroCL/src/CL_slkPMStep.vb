@@ -88,7 +88,8 @@ Public Class CL_slkPMStep
     End Sub
 
     Private Sub ShowFind()
-        With New AP_frmPrintList
+        Using frm As New AP_frmPrintList
+        With frm
             .Listed.IsMultiSelect = False
             .Listed.ListID = MenuID
             .Listed.FilterID = MenuID
@@ -105,6 +106,7 @@ Public Class CL_slkPMStep
                 End If
             End If
         End With
+        End Using
     End Sub
 #End Region
 End Class
