@@ -87,7 +87,8 @@ Public Class CL_slkPMscrap
     End Sub
 
     Private Sub ShowFind()
-        With New AP_frmPrintList
+        Using frm As New AP_frmPrintList
+        With frm
             .Listed.IsMultiSelect = False
             .Listed.ListID = MenuID
             .Listed.FilterID = MenuID
@@ -104,6 +105,7 @@ Public Class CL_slkPMscrap
                 End If
             End If
         End With
+        End Using
     End Sub
 #End Region
 End Class
