@@ -52,6 +52,7 @@ Public Class CL_slkProjList
       End If
 
       DataLoad()
+      DataSet(JS_dtProj)
       If Search IsNot Nothing Then        'AS Search
          Search.IsRefresh = True
       Else
@@ -127,6 +128,7 @@ Public Class CL_slkProjList
             End If
          End If
       End With
+      msg.Dispose()
    End Sub
 #End Region
 
