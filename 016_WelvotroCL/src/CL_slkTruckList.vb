@@ -85,7 +85,7 @@ Public Class CL_slkTruckList
    End Sub
 
    Private Sub ShowFind()
-      Dim msg As New AP.AP_frmPrintList
+      Using msg As New AP.AP_frmPrintList
       With msg
          .Listed.IsMultiSelect = False
          .Listed.ListID = MenuID
@@ -100,6 +100,7 @@ Public Class CL_slkTruckList
             End If
          End If
       End With
+      End Using
    End Sub
 #End Region
 
