@@ -195,6 +195,7 @@ Public Class HR_slkEmp2List
   End If
 
   DataGet()
+  DataSet(JS_dtEmp2)
   If Search IsNot Nothing Then
    Search.IsRefresh = True
   Else
