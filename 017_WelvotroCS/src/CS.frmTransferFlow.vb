@@ -125,6 +125,10 @@ Public Class CS_frmTransferFlow
             Return .ExecNonTrans
         End With
     End Function
+    Private Sub ShowFail()
+        Libs.JS_Funs.JS_WaitFormClose()
+        AP.Func.AP_ShowStatusText("Thực hiện không thành công.")
+    End Sub
     Private Sub Me_Load(sender As Object, e As EventArgs) Handles Me.Load
         Call IniForm()
         Me.iStatus = 1
@@ -171,7 +175,7 @@ Public Class CS_frmTransferFlow
 
         Libs.JS_Funs.JS_WaitFormShow()
         ' If locking fails, the buttons are not switched, so the form stays in the idle state.
-        If Not Disable(True) Then Exit Sub
+        If Not Disable(True) Then ShowFail() : Exit Sub
         Call ControlEnable1(False)
 
         ' The period is copied to the shared settings only after the lock succeeds and while
@@ -217,14 +221,14 @@ Public Class CS_frmTransferFlow
 
     Private Sub btnERP5_Click(sender As Object, e As EventArgs) Handles btnERP5.Click
         Libs.JS_Funs.JS_WaitFormShow()
-        If Not SetiData() Then Exit Sub
+        If Not SetiData() Then ShowFail() : Exit Sub
 
         Libs.JS_Funs.JS_WaitFormClose()
         AP.Func.AP_ShowStatusText("Đã thực hiện xong.")
     End Sub
     Private Sub btnERP6_Click(sender As Object, e As EventArgs) Handles btnERP6.Click
         Libs.JS_Funs.JS_WaitFormShow()
-        If Not RunErrorFix() Then Exit Sub
+        If Not RunErrorFix() Then ShowFail() : Exit Sub
 
         Libs.JS_Funs.JS_WaitFormClose()
         AP.Func.AP_ShowStatusText("Đã thực hiện xong.")
@@ -250,7 +254,7 @@ Public Class CS_frmTransferFlow
 
     Private Sub btnERP9_Click(sender As Object, e As EventArgs) Handles btnERP9.Click
         Libs.JS_Funs.JS_WaitFormShow()
-        If Not Disable(False) Then Exit Sub
+        If Not Disable(False) Then ShowFail() : Exit Sub
         ' Only a successful unlock returns the form to the idle state and lets it close.
         Call ControlEnable1(True)
 
@@ -262,7 +266,7 @@ Public Class CS_frmTransferFlow
         If Libs.JS_Funs.JS_ErrorValidate(cmbDataID, "") Then Exit Sub
 
         Libs.JS_Funs.JS_WaitFormShow()
-        If Not Disable(True) Then Exit Sub
+        If Not Disable(True) Then ShowFail() : Exit Sub
         Call ControlEnable2(False)
 
         Libs.JS_Common.JS_PeriodID = AP_PeriodDate1.PeriodID
@@ -301,7 +305,7 @@ Public Class CS_frmTransferFlow
 
     Private Sub btnHRM7_Click(sender As Object, e As EventArgs) Handles btnHRM7.Click
         Libs.JS_Funs.JS_WaitFormShow()
-        If Not Disable(False) Then Exit Sub
+        If Not Disable(False) Then ShowFail() : Exit Sub
         Call ControlEnable2(True)
 
         Libs.JS_Funs.JS_WaitFormClose()
