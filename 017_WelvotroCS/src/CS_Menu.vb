@@ -83,7 +83,7 @@ Public Module CS_Menu
             ' Only direct subclasses of JS_Form match; deeper descendants are skipped.
             If _Type.BaseType = GetType(JS_Form) Then
                 Try
-                    Dim _Form As JS_Form = TryCast(Activator.CreateInstance(Type.GetType(_Type.FullName)), JS_Form)
+                    Dim _Form As JS_Form = TryCast(Activator.CreateInstance(_Type), JS_Form)
                     With _Form.Lang
                         .GetText(_Form)
                         ' A failed delete or save ends the whole scan, not just this form.
