@@ -118,6 +118,9 @@ Public Class CS_frmTransferAT
     End Sub
 
     Private Sub JS_PrintBar1_ClickGrid(sender As Object, e As EventArgs) Handles JS_PrintBar1.ClickGrid
+        If ListData Is Nothing Then
+            Exit Sub
+        End If
         bgrWorker.RunWorkerAsync()
     End Sub
 
@@ -144,7 +147,7 @@ Public Class CS_frmTransferAT
     End Sub
 
     Private Sub RunWorkerStart(sender As Object, e As DoWorkEventArgs)
-        Locked(True)
+        Me.Invoke(New CallBack(Sub() Locked(True)))
         CallRun()
     End Sub
 
