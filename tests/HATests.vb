@@ -50,7 +50,10 @@ Public Class HATests
     ' HT's time rows of HAT1 today: shift HATW (8 hours, a day's work), a time sheet line of 8 hours on it, two scans of the clock (and
     ' one of a code that is no employee's) and the day the clock worked out of them, 7.5 hours.
     Private Shared Sub TimeRows()
-        Dim day = "DATE('" & JS_CurrentDate.ToString("yyyy-MM-dd") & "')"
+        ' A weekday of the current period: HA52 counts a Sunday's work apart (WorkDayWN).
+        Dim d = JS_CurrentDate
+        If d.DayOfWeek = DayOfWeek.Sunday Then d = d.AddDays(If(d.Day = 1, 1, -1))
+        Dim day = "DATE('" & d.ToString("yyyy-MM-dd") & "')"
         Exec("DELETE FROM HT_tblTimeDetail WHERE MRowID = 'HATT'") : Exec("DELETE FROM HT_tblTime WHERE MRowID = 'HATT'")
         Exec("DELETE FROM HT_tblMachineTime1 WHERE EmpID LIKE 'HAT%'") : Exec("DELETE FROM HT_tblMachineWork WHERE EmpRowID LIKE 'HAT%'")
         Exec("REPLACE INTO HT_tblShiftList (ShiftID, ShiftName1, ShiftWork, ShiftHour, iShift) VALUES ('HATW', 'Ca thử', 1, 8, 1)")
