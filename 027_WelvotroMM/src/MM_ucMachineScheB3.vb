@@ -345,6 +345,10 @@ Public Class MM_ucMachineScheB3
         Do
             _ColHeader = JS_Date2Col(_Date)
             If Not (PlanData.Columns.Contains(_ColHeader)) Then GoTo 10
+            ' A day's save accepts the rows, so they are marked again for the next day.
+            For Each _Row As DataRow In PlanData.Rows
+                If _Row.RowState = DataRowState.Unchanged Then _Row.SetAdded()
+            Next
             ' Stops at the first failed day; days already sent stay saved.
             If Not DataSaveB1(_Date, _ColHeader) Then Return False
 10:         _Date = DateAdd(DateInterval.Day, 1, _Date)
