@@ -167,6 +167,7 @@ Partial Public Class CB_frmRequire
         If List.IsLoading Then Exit Sub
         DetailAddRow()
         Dim _r = dgvDetail.GetDataRow(dgvDetail.FocusedRowHandle)
+        If _r Is Nothing Then Exit Sub
         Dim _s2 As Decimal = _r.Item("BaseAmt")
         If _s2 = 0 Then
             dgvDetail.UpdateTotalSummary()

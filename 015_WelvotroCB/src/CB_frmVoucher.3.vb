@@ -410,6 +410,7 @@ SaveExit:
         Me.DetailAddRow()
 
         Dim Row As DataRow = Me.dgvDetail.GetDataRow(Me.dgvDetail.FocusedRowHandle)
+        If Row Is Nothing Then Return
         Dim Debit As Decimal = CDec(Row.Item("Debit"))
         Dim Credit As Decimal = CDec(Row.Item("Credit"))
 
