@@ -473,7 +473,7 @@ L0:
         ' it.
         If Not BefSave(1) Then Exit Sub
         flpTools.Options.CloseOnOuterClick = False
-        Dim frm As New AP_frmDebtBal With {.TransID = MenuAllow.MenuID, .BranchID = cmbBranchID.Text, .iData = 1,
+        Using frm As New AP_frmDebtBal With {.TransID = MenuAllow.MenuID, .BranchID = cmbBranchID.Text, .iData = 1,
             .DebtObjID = cmbObjectID.Text, .DebtObjName = txtObjectName.Text, .DebtAcctID = "%",
             .RefDate = cldRequireDate.DateTime, .IsBal = True, .IsMultiSelect = True}
         If frm.ShowDialog() = DialogResult.OK Then
@@ -491,6 +491,7 @@ L0:
             dgcDetail.DataSource = List.DetailData
             dgcVat.DataSource = List.DetailData
         End If
+        End Using
         flpTools.Options.CloseOnOuterClick = True
     End Sub
 #End Region
