@@ -128,6 +128,7 @@ Public Class CB_rptTranR : Inherits JS_Form
             End With
             If Not DataDetail Is Nothing Then RunSP = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 #End Region
