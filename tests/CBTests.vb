@@ -397,4 +397,34 @@ Public Class CBTests
         Assert.Equal({Cash, Cost}, Column(lines, "AccountID"))
         Assert.Equal({"0", "400"}, Column(lines, "Debit"))
     End Sub
+
+    ' A payment request in a currency at 25,000 whose line takes a VAT of 10%: the VAT, 250,000 in VND, is 10 in that currency.
+    <Fact>
+    Public Sub RequestVat_InAForeignCurrencyIsConvertedAtTheRate()
+        Clear()
+        Exec("INSERT IGNORE INTO CL_tblForgList (ForgID, ForgName, FixedRate, IsMultiply) VALUES ('T9E', 'Ngoại tệ nhân thử', 25000, 1)")
+        Exec("INSERT IGNORE INTO CL_tblVatList (VatID, VatName1, VatPer) VALUES ('T9BV', 'Thuế thử', 10)")
+        JS_dtVat = Nothing
+        Dim screen = NewRequest("DP", 100D)
+        Session.Enter(screen, "cmbOrglID", "T9E")
+        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(screen, {New KeyEventArgs(Keys.F8)})
+        Dim lines = Session.Find(Of GridView)(screen, "dgvDetail")
+        lines.SetRowCellValue(0, "VatID", "T9BV")
+        Assert.Equal({"250000", "10"}, {Column(lines, "BaseAmt2")(0), Column(lines, "OrglAmt2")(0)})
+    End Sub
+
+    ' A receipt of 300 whose second line gets 100 before its account: on coming back to it, it takes the other lines' gap, 300.
+    <Fact>
+    Public Sub Voucher_ALineWithAnAmountButNoAccountTakesTheOtherLinesGap()
+        Clear()
+        Dim screen = Session.Open("CR")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "cmbCashAcctID", Cash)
+        Session.Enter(screen, "nudOrglAmt", 300D)
+        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(screen, {New KeyEventArgs(Keys.F8)})
+        Dim lines = Session.Find(Of GridView)(screen, "dgvDetail")
+        lines.SetRowCellValue(1, "Credit", 100D)
+        lines.FocusedRowHandle = 0 : lines.FocusedRowHandle = 1
+        Assert.Equal({"0", "300"}, Column(lines, "Credit"))
+    End Sub
 End Class
