@@ -323,7 +323,7 @@ Public Class BM_frmPurchase
     Private Sub JS_ActionBar1_ClickUndo(ByVal Sender As Object, e As EventArgs) Handles JS_ActionBar1.ClickUndo
         Select Case iStatus
             Case 2 'Add
-                If List.ListCount >= 1 Then iStatus = 1 Else iStatus = 0
+                If List.ListCount > 1 Then iStatus = 1 Else iStatus = 0
                 List.ListBind.RemoveAt(JS_ActionBar1.Position)
                 List.ListData.AcceptChanges()
             Case 3 'Edit
