@@ -320,7 +320,7 @@ Public Class BM_frmCost
         Select Case iStatus
             Case enuStatus.AddNew
                 'Sau cập nhật lại Status mới kiểm tra Chừng từa rỗng.
-                If List.ListCount < 1 Then
+                If List.ListCount < 2 Then
                     iStatus = 0
                 Else
                     iStatus = enuStatus.Normal

@@ -366,7 +366,7 @@ Public Class BM_frmSales
             Case 2
                 ' Case 2 removes the unsaved new row at the current position and returns to
                 ' browse, or to empty when no plans are left.
-                If (List.ListCount < 1) Then
+                If (List.ListCount < 2) Then
                     iStatus = 0
                 Else
                     iStatus = 1
