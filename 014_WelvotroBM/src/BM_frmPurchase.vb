@@ -402,7 +402,7 @@ Public Class BM_frmPurchase
         ' The flyout stays open while the pick dialog is up. This is restored below.
         flpTools.Options.CloseOnOuterClick = False
 
-        Dim fPrintList As New AP.AP_frmPrintListed
+        Using fPrintList As New AP.AP_frmPrintListed
         With fPrintList
             With .Listed
                 .MenuID = MenuAllow.MenuID
@@ -442,6 +442,7 @@ Public Class BM_frmPurchase
                 End With
             End If
         End With
+        End Using
         flpTools.Options.CloseOnOuterClick = True
     End Sub
 End Class
