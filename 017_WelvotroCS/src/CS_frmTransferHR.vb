@@ -112,6 +112,7 @@ Public Class CS_frmTransferHR : Inherits Welvotro.Libs.JS_Form
         Locked(False)
     End Sub
     Private Sub JS_PrintBar1_ClickGrid(ByVal sender As Object, ByVal e As System.EventArgs) Handles JS_PrintBar1.ClickGrid
+        If ListData Is Nothing Then Exit Sub
         bgrWorker.RunWorkerAsync()
     End Sub
 
@@ -131,7 +132,7 @@ Public Class CS_frmTransferHR : Inherits Welvotro.Libs.JS_Form
 
 #Region "BackgroundWorker"
     Private Sub RunWorkerStart(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
-        Locked(True)
+        Invoke(New CallBack(Sub() Locked(True)))
         CallRun()
     End Sub
     Private Sub RunWorkerEnd(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)

@@ -92,6 +92,7 @@ Public Class CS_frmTransferOT
         Locked(False)
     End Sub
     Private Sub JS_PrintBar1_ClickGrid(sender As Object, e As EventArgs) Handles JS_PrintBar1.ClickGrid
+        If ListData Is Nothing Then Exit Sub
         bgrWorker.RunWorkerAsync()
     End Sub
     Private Sub dgvList_CustomDrawCell(sender As Object, e As RowCellCustomDrawEventArgs) Handles dgvList.CustomDrawCell
@@ -106,7 +107,7 @@ Public Class CS_frmTransferOT
         End If
     End Sub
     Private Sub RunWorkerStart(sender As Object, e As System.ComponentModel.DoWorkEventArgs)
-        Locked(True)
+        Me.Invoke(New CallBack(Sub() Locked(True)))
         CallRun()
     End Sub
     Private Sub RunWorkerEnd(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs)
