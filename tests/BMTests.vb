@@ -60,6 +60,21 @@ Public Class BMTests
         Assert.Equal("Khách thử", lines.GetRowCellValue(0, "DetailName"))
         Assert.Equal("Quý", lines.GetRowCellValue(0, "Remark"))
     End Sub
+    ' Each plan: a new plan undone on an empty list leaves no plan to edit.
+    <Fact>
+    Public Sub PlanAddUndoneOnAnEmptyListLeavesNothingToEdit()
+        For Each plan In {"BM_tblSales BMS", "BM_tblPurchase BMP", "BM_tblCash BMC", "BM_tblCost BME"}
+            Dim p = plan.Split(" "c)
+            Exec("DELETE FROM " & p(0) & "Detail") : Exec("DELETE FROM " & p(0))
+            Dim screen = Session.Open(p(1))
+            Session.Press(screen, "btnAdd")
+            Using Session.Answer(DialogResult.Yes)
+                Session.Press(screen, "btnUndo")
+            End Using
+            Assert.False(Session.Find(Of Control)(screen, "btnEdit").Enabled, p(1))
+        Next
+    End Sub
+
     ' BM52: the customers' plans of the period, two of one customer (1,000,000 and 500,000) in two branches, one of another, and an item
     ' plan that the apply-to code leaves out; the branches summed, each customer shows once with its plan.
     <Fact>

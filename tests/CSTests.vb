@@ -251,6 +251,27 @@ Public Class CSTests
         flow.Close()
     End Sub
 
+    ' The entry transfer's run pressed before its list is loaded leaves the screen free to load and close.
+    <Fact>
+    Public Sub EntryTransferRunBeforeItsListLeavesTheScreenFree()
+        DataSet()
+        Dim flow = Session.Open("CSDG")
+        Session.Enter(flow, "cmbDataID", "TCS")
+        Session.Press(flow, "btnERP1")
+        OnDialog(Of Welvotro.CS.CS_frmTransferAT)(Sub(f)
+                                                      Dim bar = Session.Find(Of JS_PrintBar)(f, "JS_PrintBar1")
+                                                      Session.Press(f, "btnGrid")
+                                                      Dim until = Now.AddSeconds(2)
+                                                      While Now < until
+                                                          Application.DoEvents()
+                                                          Threading.Thread.Sleep(20)
+                                                      End While
+                                                      Assert.True(bar.Enabled AndAlso CType(CObj(f), JS_Form).CanClose)
+                                                  End Sub, Sub() Session.Press(flow, "btnERP4"))
+        Session.Press(flow, "btnERP9")
+        flow.Close()
+    End Sub
+
     ' The HRM side: an employee moved with his job rows, then the period's pay sheet; the same period's sheet is refused a second time.
     <Fact>
     Public Sub TransferFlowMovesEmployeesAndThePeriodsPayOnce()
