@@ -110,6 +110,8 @@ Partial Public Class IM_frmMoveIT
                     DetailLoad(True)
                     If .ItemErrors Then Exit Sub
                     If .ItemLimit Then Exit Sub
+                Else
+                    Exit Sub
                 End If
             End With
 
