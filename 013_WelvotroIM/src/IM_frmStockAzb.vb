@@ -16,6 +16,8 @@ Public Class IM_frmStockAzb
 
     Private Property Adj As New IM_clsInside
     Private Property Dev As New AP.GA_clsEntryDev
+    Private PostBranchID As String = ""
+    Private PostDate As Date
 
 #End Region ' Objects
 
@@ -473,6 +475,7 @@ Public Class IM_frmStockAzb
                 ' This is read only after ListSave returns, so it holds whatever ListSave left in
                 ' the row. It must be copied before IniAdj replaces the list.
                 Dev.MRowID = ListRow("MRowID")
+                PostBranchID = cmbBranchID.Text : PostDate = cldDocumentDate.DateTime
 
                 ' RunWorkerAsync throws if the previous posting is still running. The Catch below
                 ' then shows the error message, even though the document itself was saved.
@@ -543,7 +546,7 @@ Public Class IM_frmStockAzb
     ''' BackgroundWorker raises DoWork on a worker thread, so this re-enters itself through Invoke
     ''' and the whole posting runs on the UI thread. The worker thread only waits for it. The Invoke
     ''' cannot run until ClickSave has returned, which means after IniAdj has already reset the
-    ''' form.
+    ''' form, so the branch and date kept at the save are posted.
     ''' </summary>
     Private Sub CallPost()
         If Me.InvokeRequired Then
@@ -557,7 +560,7 @@ Public Class IM_frmStockAzb
         Try
             ' The document is already saved when this runs. A posting exception is caught here and
             ' shown to the user.
-            Dev.EntryPost(cmbBranchID.Text, Dev.MRowID, cldDocumentDate.DateTime)
+            Dev.EntryPost(PostBranchID, Dev.MRowID, PostDate)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
