@@ -124,7 +124,7 @@ Partial Public Class IM_frmInside
     Function ItemRow() As DataRow
         Dim das As DataRow = List.ItemNew(False)
 
-        If slkIEmodeID.Equals("") Then Return das
+        If slkIEmodeID.Text.Equals("") Then Return das
 
         ' New rows take store, offset account, project, job and cost centre from the selected
         ' movement type. A missing value becomes an empty string.

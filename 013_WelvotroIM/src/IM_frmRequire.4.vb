@@ -193,7 +193,7 @@ EndCheck:
     Private Function ItemNew() As System.Data.DataRow
         ItemNew = List.ItemNew()
         With ItemNew
-            If slkIEmodeID.Equals("") Then Exit Function
+            If slkIEmodeID.Text.Equals("") Then Exit Function
             .Item("StoreID") = slkIEmodeID.GetColumnValue("StoreID", "")
         End With
     End Function
