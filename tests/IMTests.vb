@@ -1563,4 +1563,44 @@ Public Class IMTests
         Assert.True(IsDBNull(lines.GetRowCellValue(0, "ItemID")))
         Assert.Equal(2, CType(screen, JS_Form).iStatus)
     End Sub
+
+    ' IT's set button puts the store of the mode chosen into the lines (a mode of kind 1 fills the store they go into).
+    <Fact>
+    Public Sub Transfer_SetButton_PutsTheStoreOfTheModeIntoTheLines()
+        Clear()
+        Exec("INSERT IGNORE INTO CL_tblItemIEMode (IEModeID, IEModeName1, iIEMode, TransID, StoreID) VALUES ('T9MIY', 'Chuyển vào kho một', 1, 'IT', '" & S1 & "')")
+        Dim screen = TransferTyped()
+        Session.Enter(screen, "slkIEmodeID", "T9MIY")
+        Session.Press(screen, "btnSet")
+        Assert.Equal(S1, Session.Find(Of GridView)(screen, "dgvItem").GetRowCellValue(0, "StoreID2"))
+    End Sub
+
+    ' IS's recalculate button leaves its lines recalculating: a quantity typed afterwards still gives the second unit's.
+    <Fact>
+    Public Sub Requisition_AfterTheRecalculateButton_ATypedQuantityStillGivesTheSecondUnit()
+        Clear()
+        Dim screen = Session.Open("IS")
+        Session.Press(screen, "btnAdd")
+        Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
+        GetType(DevExpress.XtraGrid.Views.Base.BaseView).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lines, {EventArgs.Empty})
+        lines.SetRowCellValue(0, "ItemID", Item2)
+        Session.Find(Of DevExpress.Utils.FlyoutPanel)(screen, "flpTools").ShowPopup()
+        Session.Press(screen, "btnCalc")
+        lines.SetRowCellValue(0, "QtyUM1", 5D)
+        Assert.Equal(5D, CDec(lines.GetRowCellValue(0, "QtyUM2")))
+    End Sub
+
+    ' IST's line typed on its screen gets its second unit's quantity from the first.
+    <Fact>
+    Public Sub Count_TypedQuantity_GivesTheSecondUnit()
+        Clear()
+        Call New Welvotro.CL.CL_slkItemList().DataLoad()
+        Dim screen = Session.Open("IST")
+        Session.Press(screen, "btnAdd")
+        Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
+        GetType(DevExpress.XtraGrid.Views.Base.BaseView).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(lines, {EventArgs.Empty})
+        lines.SetRowCellValue(0, "ItemID", Item2)
+        lines.SetRowCellValue(0, "QtyUM1", 3D)
+        Assert.Equal(3D, CDec(lines.GetRowCellValue(0, "QtyUM2")))
+    End Sub
 End Class
