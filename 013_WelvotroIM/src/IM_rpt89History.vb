@@ -27,9 +27,16 @@ Public Class IM_rpt89History
             ' Columns are generated from the data only when the saved layout defined none.
             .OptionsBehavior.AutoPopulateColumns = IIf(dgbGrid.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
-            If AP_Shared.DefaultIM.IsOnlyQty Then
-                ' The layout loaded above must contain these four columns. Otherwise the lookup
-                ' has nothing to hide.
+        End With
+        HideCost()
+    End Sub
+    ''' <summary>
+    ''' Quantity-only mode hides the cost columns once the grid has them: the saved layout's at load,
+    ''' else those that the first grid run's data brings.
+    ''' </summary>
+    Private Sub HideCost()
+        With dgbGrid
+            If AP_Shared.DefaultIM.IsOnlyQty AndAlso .Columns.Count > 0 Then
                 .Columns("CostAmt").Visible = False
                 .Columns("CostUM1").Visible = False
                 .Columns("CostUM2").Visible = False
@@ -86,6 +93,7 @@ Public Class IM_rpt89History
         Select Case iReturn
             Case 2 '----------------> Grid
                 dgcGrid.DataSource = DataDetail
+                HideCost()
                 dgbGrid.ExpandAllGroups()
                 tabGrid.SelectedTabPage = pageGrid
 

@@ -33,9 +33,17 @@ Public Class IM_rpt91Trial
         With dgbGrid
             .OptionsBehavior.AutoPopulateColumns = IIf(.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
-            ' These column names must exist in the layout. When only quantities are allowed, every
-            ' cost and amount column is hidden.
-            If DefaultIM.IsOnlyQty Then
+        End With
+        HideCost()
+    End Sub
+    ''' <summary>
+    ''' Quantity-only mode hides the cost columns once the grid has them: the saved layout's at load,
+    ''' else those that the first grid run's data brings.
+    ''' </summary>
+    Private Sub HideCost()
+        With dgbGrid
+            ' When only quantities are allowed, every cost and amount column is hidden.
+            If DefaultIM.IsOnlyQty AndAlso .Columns.Count > 0 Then
                 .Columns("ACostUM1").Visible = False
                 .Columns("ACostAmt").Visible = False
                 .Columns("BCostUM1").Visible = False
@@ -121,6 +129,7 @@ Public Class IM_rpt91Trial
         Select Case iReturn
             Case 2
                 dgcGrid.DataSource = DataDetail
+                HideCost()
                 dgbGrid.ExpandAllGroups()
                 tabGrid.SelectedTabPage = pageGrid
                 ' The options panel hides only when rows came back, so the filters stay in view

@@ -28,7 +28,16 @@ Public Class IM_rpt94Card
             ' Otherwise the layout's columns are kept.
             .OptionsBehavior.AutoPopulateColumns = CBool(IIf(.Columns.Count <= 0, True, False))
             .OptionsBehavior.ReadOnly = True
-            If DefaultIM.IsOnlyQty Then
+        End With
+        HideCost()
+    End Sub
+    ''' <summary>
+    ''' Quantity-only mode hides the cost columns once the grid has them: the saved layout's at load,
+    ''' else those that the first grid run's data brings.
+    ''' </summary>
+    Private Sub HideCost()
+        With dgbGrid
+            If DefaultIM.IsOnlyQty AndAlso .Columns.Count > 0 Then
                 .Columns("BCostUM1T").Visible = False
                 .Columns("BCostAmtT").Visible = False
                 .Columns("CCostUM1T").Visible = False
@@ -96,6 +105,7 @@ Public Class IM_rpt94Card
         Select Case iReturn
             Case 2
                 dgcGrid.DataSource = DataDetail
+                HideCost()
                 dgbGrid.ExpandAllGroups()
                 tabGrid.SelectedTabPage = pageGrid
                 If dgbGrid.RowCount > 0 Then
