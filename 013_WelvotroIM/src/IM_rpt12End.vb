@@ -322,17 +322,16 @@ Public Class IM_rpt12End
         HideColumns()
     End Sub
     ''' <summary>
-    ''' Printing is refused when item group, item, account, store and sales order are all "%". An
-    ''' unchecked account, store or SO option has an empty picker, which is not "%", so the request
-    ''' passes.
+    ''' Printing is refused when item group, item, account, store and sales order are all "%" (or
+    ''' empty, for a picker cleared by its unchecked option).
     ''' </summary>
     Private Sub ClickBef(sender As Object, ByVal e As System.EventArgs)
         JS_Common.JS_ErrorPro.Clear()
         If AP_ItemGrpListed1.Text.Equals("%") Then
             If AP_ItemListed1.Text.Equals("%") Then
-                If AP_AcctListed1.Text.Equals("%") Then
-                    If AP_StoreListed1.Text.Equals("%") Then
-                        If AP_SOListed1.Text.Equals("%") Then
+                If AP_AcctListed1.Text.Equals("%") OrElse AP_AcctListed1.Text = "" Then
+                    If AP_StoreListed1.Text.Equals("%") OrElse AP_StoreListed1.Text = "" Then
+                        If AP_SOListed1.Text.Equals("%") OrElse AP_SOListed1.Text = "" Then
                             Dim msg As String = AP.Func.AP_ShowAlertPanel("ErrorPrt")
                             AP_ItemGrpListed1.IsErrorValidate(msg) : AP_ItemListed1.IsErrorValidate(msg)
                             AP_AcctListed1.IsErrorValidate(msg) : AP_StoreListed1.IsErrorValidate(msg) : AP_SOListed1.IsErrorValidate(msg)

@@ -357,9 +357,10 @@ Public Class IM_rpt13Ledger : Inherits JS_Form
 
     Private Sub ClickBef(sender As Object, e As EventArgs)
         JS_ErrorPro.Clear()
-        ' A run with item group, item and store all left at "%" is refused, and all three
+        ' A run with item group, item and store all left at "%" (an unchecked store option leaves
+        ' its list empty) is refused, and all three
         ' selectors are marked with the same error.
-        If AP_ItemGrpListed1.Text.Equals("%") AndAlso AP_ItemListed1.Text.Equals("%") AndAlso AP_StoreListed1.Text.Equals("%") Then
+        If AP_ItemGrpListed1.Text.Equals("%") AndAlso AP_ItemListed1.Text.Equals("%") AndAlso (AP_StoreListed1.Text.Equals("%") OrElse AP_StoreListed1.Text = "") Then
             Dim sError As String = AP.Func.AP_ShowAlertPanel("ErrorPrt")
             AP_ItemGrpListed1.IsErrorValidate(sError)
             AP_ItemListed1.IsErrorValidate(sError)

@@ -312,7 +312,7 @@ Public Class IM_rpt14Card
         JS_ErrorPro.Clear()
         ' Refuses a run with no item group, item or store chosen; "Deny" in the sender's Tag is
         ' the print bar's signal to cancel.
-        If AP_ItemGrpListed1.Text.Equals("%") AndAlso AP_ItemListed1.Text.Equals("%") AndAlso AP_StoreListed1.Text.Equals("%") Then
+        If AP_ItemGrpListed1.Text.Equals("%") AndAlso AP_ItemListed1.Text.Equals("%") AndAlso (AP_StoreListed1.Text.Equals("%") OrElse AP_StoreListed1.Text = "") Then
             Dim Msg As String = AP_ShowAlertPanel("ErrorPrt")
             Call AP_ItemGrpListed1.IsErrorValidate(Msg)
             Call AP_ItemListed1.IsErrorValidate(Msg)
