@@ -197,8 +197,8 @@ Public Class IM_rpt12End
         If RunSP() = False Then Exit Sub
         Select Case iReturn
             Case 2
-                HideColumns()
                 dgcGrid.DataSource = DataDetail
+                HideColumns()
                 dgbGrid.ExpandAllGroups()
                 tabGrid.SelectedTabPage = pageGrid
                 ' The options panel stays open on an empty result so the filters can be changed at
