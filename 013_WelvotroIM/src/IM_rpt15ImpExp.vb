@@ -135,8 +135,8 @@ Public Class IM_rpt15ImpExp
         End Select
     End Sub
     ''' <summary>
-    ''' Returns False when any exception is thrown, and the exception is discarded without a
-    ''' message. Returns True for any non-null table, including an empty one.
+    ''' Returns False when any exception is thrown, after showing its message. Returns True for
+    ''' any non-null table, including an empty one.
     ''' </summary>
     Public Function RunSP() As Boolean
         RunSP = False
@@ -168,7 +168,7 @@ Public Class IM_rpt15ImpExp
 
             If Not (DataDetail Is Nothing) Then RunSP = True
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
     End Function
 #End Region

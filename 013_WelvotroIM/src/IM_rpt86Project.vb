@@ -98,8 +98,8 @@ Public Class IM_rpt86Project : Inherits JS_Form
         End Select
     End Sub
     ''' <summary>
-    ''' Returns True only when the procedure returned a table; any exception gives False and Print
-    ''' shows nothing.
+    ''' Returns True only when the procedure returned a table; any exception shows its message and
+    ''' gives False, and Print shows nothing.
     ''' </summary>
     Public Function RunSP() As Boolean
         Dim Ret As Boolean = False
@@ -124,7 +124,7 @@ Public Class IM_rpt86Project : Inherits JS_Form
             End With
             If DataDetail IsNot Nothing Then Ret = True
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
         Return Ret
     End Function

@@ -102,7 +102,7 @@ Public Class IM_rptColorSize59
 
         ' Reset first so a failed run cannot leave the previous result behind.
         DataDetail = New DataTable
-        ' RunSP returns False on any error, so nothing is shown and no message is raised.
+        ' RunSP returns False on any error (an exception shows its message), so nothing is shown.
         If RunSP() = False Then Exit Sub
         Select Case _iReturn
             Case 2
@@ -160,6 +160,7 @@ Public Class IM_rptColorSize59
             ' False.
             If DataDetail Is Nothing = False Then _bReturn = True
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
         Return _bReturn
     End Function

@@ -178,8 +178,8 @@ Public Class IM_rptConfirm91
     End Sub
 
     ''' <summary>
-    ''' Any exception leaves the result False, so Print returns without showing anything and without
-    ''' a message.
+    ''' Any exception shows its message and leaves the result False, so Print returns without
+    ''' showing anything.
     ''' </summary>
     Private Function RunSP() As Boolean
         RunSP = False
@@ -205,6 +205,7 @@ Public Class IM_rptConfirm91
             If Not DataList Is Nothing Then RunSP = True
 
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
 
     End Function

@@ -117,8 +117,8 @@ Public Class IM_rptItemCycle
         End With
 
         DataDetail = New DataTable
-        ' RunSP returns False on any exception or a missing table, and the screen then stays
-        ' unchanged with no message.
+        ' RunSP returns False on any exception (after showing its message) or a missing table, and
+        ' the screen then stays unchanged.
         If Not RunSP() Then Exit Sub
         '-----------------------------------------------------------
         Select Case _iReturn
@@ -156,7 +156,7 @@ Public Class IM_rptItemCycle
     End Sub
 
     ''' <summary>
-    ''' Errors are swallowed here; the caller sees only False.
+    ''' Errors are shown here; the caller sees only False.
     ''' </summary>
     Public Function RunSP() As Boolean
         Dim Value As Boolean = False
@@ -183,6 +183,7 @@ Public Class IM_rptItemCycle
             End With
             If (Not DataDetail Is Nothing) Then Value = True
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
         Return Value
     End Function

@@ -128,8 +128,8 @@ Public Class IM_rptRecordAdj
             .OptionText = AP_Branch1.TextSelected & AP_AcctListed1.TextSelected & AP_StoreListed1.TextSelected & AP_ItemGrpListed1.TextSelected & AP_ItemListed1.TextSelected
         End With
 
-        ' RunSP swallows any exception and returns False, so a failed query leaves the grid and
-        ' the pivot unchanged with no message.
+        ' RunSP shows any exception's message and returns False, so a failed query leaves the grid
+        ' and the pivot unchanged.
         If Not RunSP() Then Exit Sub
         Select Case _iReturn
             Case 2
@@ -178,6 +178,7 @@ Public Class IM_rptRecordAdj
             ' A Nothing table counts as failure. An empty table counts as success.
             If DataList IsNot Nothing Then _Return = True
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
         Return _Return
     End Function
