@@ -83,7 +83,7 @@ Public Class IM_rpt45ISsch
             .iData = 0
 
             .OptionText = AP_Branch1.TextSelected + AP_TransIV1.TextSelected + AP_ObjListed1.TextSelected + _
-                         AP_TruckListed1.TextSelected + AP_StoreListed1.TextSelected + AP_RSListed1.TextSelected + _
+                         AP_TruckListed1.TextSelected + AP_AssignTo1.TextSelected + AP_StoreListed1.TextSelected + AP_RSListed1.TextSelected + _
                          AP_ItemGrpListed1.TextSelected + AP_ItemListed1.TextSelected
 
         End With
@@ -124,7 +124,7 @@ Public Class IM_rpt45ISsch
     End Sub
 
     ''' <summary>
-    ''' Any exception is swallowed and gives False. An empty but non-null table still gives True.
+    ''' Any exception is shown to the user and gives False. An empty but non-null table still gives True.
     ''' </summary>
     Public Function RunSP() As Boolean
         Dim b As Boolean = False
@@ -153,7 +153,7 @@ Public Class IM_rpt45ISsch
             End With
             If RptData IsNot Nothing Then b = True
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
         Return b
     End Function
