@@ -80,7 +80,7 @@ Public Class IM_rpt46IRsch
             .CanPrt = MenuAllow.IsPrt
             .iData = 0
 
-            .OptionText = AP_Branch1.TextSelected + AP_TransIV1.TextSelected + AP_ObjListed1.TextSelected + AP_TruckListed1.TextSelected + AP_StoreListed1.TextSelected + AP_RSListed1.TextSelected + AP_ItemGrpListed1.TextSelected + AP_ItemListed1.TextSelected
+            .OptionText = AP_Branch1.TextSelected + AP_TransIV1.TextSelected + AP_ObjListed1.TextSelected + AP_TruckListed1.TextSelected + AP_AssignTo1.TextSelected + AP_StoreListed1.TextSelected + AP_RSListed1.TextSelected + AP_ItemGrpListed1.TextSelected + AP_ItemListed1.TextSelected
         End With
 
         ' A failed query stops all three outputs, including the printed report and the pivot.
@@ -115,8 +115,8 @@ Public Class IM_rpt46IRsch
     End Sub
     Public Function RunSP() As Boolean
         Dim _return As Boolean = False
-        ' Any exception is swallowed and reported only as False, and the caller then shows
-        ' nothing.
+        ' Any exception is shown to the user and reported as False, and the caller then shows
+        ' nothing more.
         Try
             With JS_SVR
                 .SqlCmdType = CommandType.StoredProcedure
@@ -144,6 +144,7 @@ Public Class IM_rpt46IRsch
             ' A Nothing result also counts as failure.
             If RptData IsNot Nothing Then _return = True
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
         Return _return
     End Function
