@@ -185,7 +185,7 @@ Public Class IM_rptAbcJournal
             .CanPrt = MenuAllow.IsPrt
             .iData = AP_iData1.Value
             ' Option string
-            .OptionText = AP_Branch1.TextSelected + AP_ObjList1.TextSelected + AP_AcctListed1.TextSelected + AP_StoreListed1.TextSelected + AP_ItemGrpListed1.TextSelected + AP_ItemListed1.TextSelected + AP_AbcList1.TextSelected
+            .OptionText = AP_Branch1.TextSelected + AP_ObjList1.TextSelected + AP_IEModeList1.TextSelected + AP_AcctListed1.TextSelected + AP_StoreListed1.TextSelected + AP_ItemGrpListed1.TextSelected + AP_ItemListed1.TextSelected + AP_AbcList1.TextSelected
         End With
 
         ' A run that throws leaves this empty table rather than the previous results.

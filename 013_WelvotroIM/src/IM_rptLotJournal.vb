@@ -166,7 +166,7 @@ Public Class IM_rptLotJournal
             .IsReturn = (_iReturn = 2)
             .CanPrt = MenuAllow.IsPrt
             .iData = AP_iData1.Value
-            .OptionText = AP_Branch1.TextSelected & AP_ObjList1.TextSelected & AP_AcctListed1.TextSelected & AP_StoreListed1.TextSelected & AP_ItemGrpListed1.TextSelected & AP_ItemListed1.TextSelected & AP_LotList1.TextSelected
+            .OptionText = AP_Branch1.TextSelected & AP_ObjList1.TextSelected & AP_IEModeList1.TextSelected & AP_AcctListed1.TextSelected & AP_StoreListed1.TextSelected & AP_ItemGrpListed1.TextSelected & AP_ItemListed1.TextSelected & AP_LotList1.TextSelected
         End With
 
         ' RunSP returns False on a Nothing result or any exception, and Print then ends; an
