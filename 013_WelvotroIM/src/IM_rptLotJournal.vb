@@ -22,6 +22,8 @@ Public Class IM_rptLotJournal
         AP_PeriodDate1.Date2 = ParaFR.Date2
         ' The "<Listed>" marker is turned back into the "%" wildcard before it goes into the list
         ' control.
+        AP_ObjList1.Text = Replace(ParaFR.ObjectID, "<Listed>", "%")
+        AP_IEModeList1.Text = Replace(ParaFR.EntryID, "<Listed>", "%")
         AP_AcctListed1.Text = Replace(ParaFR.AccountID, "<Listed>", "%")
         AP_StoreListed1.Text = Replace(ParaFR.StoreID, "<Listed>", "%")
         AP_LotList1.Text = Replace(ParaFR.LocalID, "<Listed>", "%")
