@@ -1603,4 +1603,22 @@ Public Class IMTests
         lines.SetRowCellValue(0, "QtyUM1", 3D)
         Assert.Equal(3D, CDec(lines.GetRowCellValue(0, "QtyUM2")))
     End Sub
+
+    ' A quantity-only user (IM's default IsOnlyQty) opens IM15 and IM92, which have no saved layout, and their grid shows no cost.
+    <Theory>
+    <InlineData("IM15", "BCostAmt")> <InlineData("IM92", "DCostAmt")>
+    Public Sub QuantityOnlyUser_OpensTheReportWithoutALayoutAndItsGridShowsNoCost(code As String, cost As String)
+        Clear()
+        Stock("II", S1, 10D, 1000D, Today)
+        AP.AP_Shared.DefaultIM.IsOnlyQty = True
+        Try
+            Dim screen = Session.Open(code)
+            Session.Find(Of AP.AP_ucPrintListed)(screen, "AP_ItemListed1").Text = Item
+            Session.Press(screen, "btnGrid")
+            Dim column = Session.Find(Of GridView)(screen, "dgbGrid").Columns(cost)
+            Assert.False(column Is Nothing OrElse column.Visible)
+        Finally
+            AP.AP_Shared.DefaultIM.IsOnlyQty = False
+        End Try
+    End Sub
 End Class
