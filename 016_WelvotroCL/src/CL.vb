@@ -235,6 +235,7 @@ Public Class CL_cmbVatList
                     ComboX.EditValue = .EntryID
                 End If
             End If
+            .Dispose()
         End With
     End Sub
     Private Sub ShowAdd()
@@ -258,6 +259,7 @@ Public Class CL_cmbVatList
                 End If
 
             End If
+            .Dispose()
         End With
         menAdd = Nothing
     End Sub
@@ -339,6 +341,7 @@ Public Class CL_cmbTruckList
                     ComboX.EditValue = .EntryID
                 End If
             End If
+            .Dispose()
         End With
     End Sub
     Private Sub ShowAdd()
@@ -362,6 +365,7 @@ Public Class CL_cmbTruckList
                 End If
 
             End If
+            .Dispose()
         End With
         menAdd = Nothing
     End Sub
@@ -473,6 +477,7 @@ Public Class CL_cmbStoreList
                     ComboX.EditValue = .EntryID
                 End If
             End If
+            .Dispose()
         End With
     End Sub
     Private Sub ShowAdd()
@@ -498,6 +503,7 @@ Public Class CL_cmbStoreList
                 End If
 
             End If
+            .Dispose()
         End With
         menAdd = Nothing
     End Sub

@@ -201,6 +201,7 @@ Public Class CL_cmbItemPlan
                     End If
                 End If
             End With
+            frm.Dispose()
         End With
     End Sub
     Private Sub ShowFind()
@@ -221,6 +222,7 @@ Public Class CL_cmbItemPlan
                 End If
             End If
         End With
+        frm.Dispose()
     End Sub
 End Class
 
@@ -303,6 +305,7 @@ Public Class CL_cmbItemIEMode
                     End If
                 End If
             End With
+            frm.Dispose()
         End With
     End Sub
     Private Sub ShowFind()
@@ -323,6 +326,7 @@ Public Class CL_cmbItemIEMode
                 End If
             End If
         End With
+        frm.Dispose()
     End Sub
 End Class
 
@@ -413,6 +417,7 @@ Public Class CL_cmbItemList
                     End If
                 End If
             End With
+            frm.Dispose()
         End With
     End Sub
     Private Sub ShowFind()
@@ -433,5 +438,6 @@ Public Class CL_cmbItemList
                 End If
             End If
         End With
+        frm.Dispose()
     End Sub
 End Class
