@@ -187,7 +187,7 @@ Public Class CL_cmbItemPlan
             .AllowLoad()
             If .IsRun = False Then Exit Sub
 
-            Dim frm As New CL_frmItemSeries
+            Dim frm As New CL_frmItemPlan
             With frm
                 .MenuAllow = ma
                 If .ShowDialog = DialogResult.OK Then

@@ -91,7 +91,7 @@ Public Class CL_cmbSignal
             If Not .IsRun Then Exit Sub
         End With
 
-        Dim frm As New CL_frmCostList
+        Dim frm As New CL_frmSignal
         With frm
             .MenuAllow = MenuAllow
             If .ShowDialog = DialogResult.OK Then
