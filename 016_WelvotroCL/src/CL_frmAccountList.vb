@@ -267,15 +267,14 @@ Public Class CL_frmAccountList
     Private Sub JS_ActionBar1_ClickUndo(ByVal Sender As Object, ByVal e As EventArgs) Handles JS_ActionBar1.ClickUndo
         Select Case iStatus
             Case 2%
+                ' Drops the unsaved row that Add or Copy created at the current position.
+                List.ListBind.RemoveAt(JS_ActionBar1.Position)
+                List.ListData.AcceptChanges()
                 If List.ListCount < 1 Then
                     iStatus = 0
                 Else
                     iStatus = 1
                 End If
-
-                ' Drops the unsaved row that Add or Copy created at the current position.
-                List.ListBind.RemoveAt(JS_ActionBar1.Position)
-                List.ListData.AcceptChanges()
             Case 3
                 iStatus = 1
                 List.ListEdit()

@@ -146,15 +146,15 @@ Public Class CL_frmBankAcno
     Private Sub JS_ActionBar1_ClickUndo(ByVal Sender As Object, ByVal e As EventArgs) Handles JS_ActionBar1.ClickUndo
         Select Case iStatus
             Case 2
+                ' Only status 2, set by Add and Copy, removes the pending row. Status 3, set by
+                ' Edit, reverts the pending edits instead.
+                List.ListBind.RemoveAt(JS_ActionBar1.Position)
+                List.ListData.AcceptChanges()
                 If List.ListCount < 1 Then
                     iStatus = 0
                 Else
                     iStatus = 1
                 End If
-                ' Only status 2, set by Add and Copy, removes the pending row. Status 3, set by
-                ' Edit, reverts the pending edits instead.
-                List.ListBind.RemoveAt(JS_ActionBar1.Position)
-                List.ListData.AcceptChanges()
             Case 3
                 iStatus = 1
                 List.ListData.RejectChanges()

@@ -149,15 +149,15 @@ Public Class CL_frmHospitalList
     Private Sub JS_ActionBar1_ClickUndo(ByVal Sender As System.Object, ByVal e As System.EventArgs) Handles JS_ActionBar1.ClickUndo
         Select Case iStatus
             Case 2
+                ' Status is set from the count after the unsaved new row is dropped.
+                ' AcceptChanges keeps the drop out of the next save.
+                List.ListBind.RemoveAt(JS_ActionBar1.Position)
+                List.ListData.AcceptChanges()
                 If List.ListCount < 1 Then
                     iStatus = 0
                 Else
                     iStatus = 1
                 End If
-                ' Status is set from the count before the unsaved new row is dropped.
-                ' AcceptChanges keeps the drop out of the next save.
-                List.ListBind.RemoveAt(JS_ActionBar1.Position)
-                List.ListData.AcceptChanges()
             Case 3
                 ' Rejects every pending change in ListData, not just the current row.
                 List.ListData.RejectChanges()
