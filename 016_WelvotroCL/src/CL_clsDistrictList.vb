@@ -138,11 +138,11 @@ Public Class CL_clsDistrictList
     End Sub
 
     ''' <summary>
-    ''' ListBind.Position indexes ListData.Rows directly, so the bound view must keep table order;
-    ''' an empty table yields a new detached row.
+    ''' The row is taken from the current item of the bound view;
+    ''' an empty table or view yields a new detached row.
     ''' </summary>
     Public Function ListPosition() As DataRow
-        If ListData.Rows.Count <= 0 Then Return ListData.NewRow
+        If ListData.Rows.Count <= 0 OrElse ListBind.Position < 0 Then Return ListData.NewRow
         Dim rPosition As DataRow = CType(ListBind.Current, DataRowView).Row
         With rPosition
             ' AcceptChanges commits all pending changes in the table and removes deleted rows
