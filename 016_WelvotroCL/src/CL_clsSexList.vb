@@ -166,9 +166,8 @@ Public Class CL_clsSexList
     ' 修改:
     '--------------------------------------------------------------------------------------------------------------------------------------------
     Public Function ListPosition() As DataRow
-        ' Only an empty table returns the detached placeholder. With rows present, Position must
-        ' be 0 or more, since Rows(-1) throws.
-        If ListData.Rows.Count <= 0 Then
+        ' An empty table, or a binding with no current row, returns the detached placeholder.
+        If ListData.Rows.Count <= 0 OrElse ListBind.Current Is Nothing Then
             Return ListData.NewRow
         End If
         Dim drTemp As DataRow = CType(ListBind.Current, DataRowView).Row
