@@ -717,4 +717,43 @@ Public Class CatalogTests
         End Try
     End Sub
 
+    ' An add undone on a list that the find bar left empty leaves the screen empty: nothing to edit or delete.
+    <Theory>
+    <InlineData("CLG")>
+    <InlineData("CLC")>
+    <InlineData("CLQ")>
+    <InlineData("CLF")>
+    <InlineData("CLA")>
+    <InlineData("CLB")>
+    <InlineData("CLHH")>
+    Public Sub Catalog_UndoOfAnAddOnAnEmptyListLeavesItEmpty(code As String)
+        Using Session.Answer(DialogResult.Yes)
+            Dim screen = Session.Open(code)
+            Dim findBar = Session.Find(Of JS_FindBar)(screen, "JS_FindBar1")
+            Session.Find(Of GridView)(findBar, "dgvList").SetRowCellValue(0, "DataValue", "T9NONE")
+            Session.Press(findBar, "btnFind")
+            Assert.Equal(0, ListGrid(screen).RowCount)
+            Session.Press(screen, "btnAdd")
+            Session.Press(screen, "btnUndo")
+            Assert.Equal(0, CInt(CType(screen, JS_Form).iStatus))
+        End Using
+    End Sub
+
+    ' F2 on a picker opens its own catalog's entry form.
+    <Theory>
+    <InlineData("CL_cmbAcademic", "CL_frmAcademic")>
+    <InlineData("CL_cmbItemPlan", "CL_frmItemPlan")>
+    <InlineData("CL_cmbSignal", "CL_frmSignal")>
+    Public Sub Picker_AddOpensItsOwnCatalog(type As String, form As String)
+        Dim combo As New JS_Combo, picker As Object = Activator.CreateInstance(GetType(CL_cmbZoneList).Assembly.GetType("Welvotro.CL." & type))
+        picker.Combo = combo
+        picker.DataLoad()
+        Dim opened As String = Nothing
+        OnDialog(Of Form)(Sub(f)
+                              opened = f.GetType().Name
+                              f.DialogResult = DialogResult.Cancel
+                          End Sub, Sub() GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(combo, {New KeyEventArgs(Keys.F2)}))
+        Assert.Equal(form, opened)
+    End Sub
+
 End Class
