@@ -100,6 +100,7 @@ Public Class CL_slkDistrictList
             End If
          End If
       End With
+      msg.Dispose()
    End Sub
 #End Region
 

@@ -126,6 +126,7 @@ Public Class CL_slkJobList
             End If
          End If
       End With
+      msg.Dispose()
    End Sub
 #End Region
 

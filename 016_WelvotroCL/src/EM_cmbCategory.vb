@@ -91,6 +91,7 @@ Public Class EM_cmbCategory
                 End If
             End If
         End With
+        frm.Dispose()
     End Sub
 #Region "属性定义"
     ''' <summary>

@@ -120,6 +120,7 @@ Public Class HR_slkEmp1List
      SearchX.EditValue = .EntryID
     End If
    End If
+   .Dispose()
   End With
  End Sub
 #End Region
@@ -295,6 +296,7 @@ Public Class HT_slkShiftList
      SearchX.EditValue = .EntryID
     End If
    End If
+   .Dispose()
   End With
  End Sub
 #End Region
@@ -380,6 +382,7 @@ Public Class DM_slkCredit
      SearchX.EditValue = .EntryID
     End If
    End If
+   .Dispose()
   End With
  End Sub
 #End Region

@@ -102,5 +102,6 @@ Public Class SS_slkContList
                 End If
             End If
         End With
+        frm.Dispose()
     End Sub
 End Class

@@ -124,6 +124,7 @@ Public Class CL_cmbSignal
                 End If
             End If
         End With
+        frm.Dispose()
     End Sub
 End Class
 ''' <summary>
@@ -204,6 +205,7 @@ Public Class EM_cmbMachine
                 End If
             End If
         End With
+        frm.Dispose()
     End Sub
 End Class
 ''' <summary>
@@ -284,5 +286,6 @@ Public Class EM_cmbSpot
                 End If
             End If
         End With
+        frm.Dispose()
     End Sub
 End Class
