@@ -296,6 +296,7 @@ Public Class CL_frmItemIEMode
             ' The text box changes only when the dialog returns OK. MaxLen keeps the new code
             ' within the 10 characters the box allows.
             If .ShowDialog() = DialogResult.OK Then txtIEModeID.Text = .ID2
+            .Dispose()
         End With
     End Sub
 #End Region

@@ -343,7 +343,7 @@ Partial Public Class CL_frmItemList
                 .MaxLen = txtItemID.Properties.MaxLength
             }
             If frm.ShowDialog() = DialogResult.OK Then txtItemID.Text = frm.ID2
-            frm = Nothing
+            frm.Dispose()
         End If
     End Sub
 

@@ -160,6 +160,7 @@ Public Class CL_frmItemPlan
                 txtItemPlanID.Text = .ID2
             End If
         End With
+        _frm.Dispose()
     End Sub
 
     Private Sub JS_ActionBar1_ClickAdd(ByVal Sender As System.Object, e As System.EventArgs) Handles JS_ActionBar1.ClickAdd

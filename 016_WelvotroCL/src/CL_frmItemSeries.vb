@@ -177,6 +177,7 @@ Public Class CL_frmItemSeries
             .MaxLen = txtSeriesID.Properties.MaxLength
             If .ShowDialog = DialogResult.OK Then txtSeriesID.Text = CType(.ID2, Object)
         End With
+        frmMa.Dispose()
     End Sub
 #End Region
 

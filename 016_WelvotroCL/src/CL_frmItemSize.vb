@@ -146,6 +146,7 @@ Public Class CL_frmItemSize
                 ' SizeID.
                 txtSizeID.Text = .ID2
             End If
+            .Dispose()
         End With
     End Sub
 

@@ -239,6 +239,7 @@ Public Class CL_frmJobTitle
                 txtJobTitleID.Text = .ID2
             End If
         End With
+        frm.Dispose()
     End Sub
 
 End Class

@@ -259,6 +259,7 @@ Public Class CL_frmLocalList
                 txtLocalID.Text = .ID2
             End If
         End With
+        f.Dispose()
     End Sub
 #End Region
 

@@ -142,6 +142,7 @@ Public Class CL_frmObjectGrp
             .ID1 = txtObjGrpID.Text
             .MaxLen = txtObjGrpID.Properties.MaxLength
             If .ShowDialog = DialogResult.OK Then txtObjGrpID.Text = .ID2
+            .Dispose()
         End With
     End Sub
 

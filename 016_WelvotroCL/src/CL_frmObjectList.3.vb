@@ -233,6 +233,7 @@ Partial Public Class CL_frmObjectList
                     txtObjectID.Text = .ID2
                 End If
             End With
+            f.Dispose()
         End If
     End Sub
 #End Region

@@ -229,5 +229,6 @@ Public Class CL_frmPMProgr
                 txtProgrID.Text = .ID2
             End If
         End With
+        f.Dispose()
     End Sub
 End Class

@@ -234,6 +234,7 @@ Public Class CL_frmPMStep
                 txtStepID.Text = .ID2
             End If
         End With
+        _Frm.Dispose()
     End Sub
 
 End Class

@@ -233,6 +233,7 @@ Public Class CL_frmPMVer
             If .ShowDialog() = System.Windows.Forms.DialogResult.OK Then
                 txtVerID.Text = .ID2
             End If
+            .Dispose()
         End With
     End Sub
 

@@ -126,6 +126,7 @@ Public Class CL_frmPMpack
             If .ShowDialog = DialogResult.OK Then
                 txtPackID.Text = .ID2
             End If
+            .Dispose()
         End With
     End Sub
     Private Sub JS_ActionBar1_ClickAdd(Sender As System.Object, e As System.EventArgs) Handles JS_ActionBar1.ClickAdd

@@ -221,5 +221,6 @@ Public Class CL_frmPMscrap
                 txtScrapID.Text = .ID2
             End If
         End With
+        zFrm.Dispose()
     End Sub
 End Class

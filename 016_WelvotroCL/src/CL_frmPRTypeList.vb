@@ -171,6 +171,7 @@ Public Class CL_frmPRTypeList
             .MaxLen = txtPRTypeID.Properties.MaxLength
             If .ShowDialog = System.Windows.Forms.DialogResult.OK Then txtPRTypeID.Text = .ID2
         End With
+        frmReid.Dispose()
     End Sub
 
 #Region "ActionBar:"

@@ -140,6 +140,7 @@ Public Class CL_frmPortList
                 txtPortID.Text = .ID2
             End If
         End With
+        frm.Dispose()
     End Sub
 
     Private Sub JS_ActionBar1_ClickAdd(ByVal Sender As Object, ByVal e As System.EventArgs) Handles JS_ActionBar1.ClickAdd

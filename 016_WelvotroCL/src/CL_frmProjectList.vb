@@ -127,6 +127,7 @@ Public Class CL_frmProjectList
                 txtProjectID.Text = .ID2
             End If
         End With
+        objectfrm.Dispose()
     End Sub
     '--- ACTIONBAR
     Private Sub JS_ActionBar1_ClickAdd(Sender As Object, e As EventArgs) Handles JS_ActionBar1.ClickAdd

@@ -128,6 +128,7 @@ Public Class CL_frmStoreList
             .MaxLen = txtStoreID.Properties.MaxLength
             ' The code changes only when the rename dialog returns OK.
             If .ShowDialog = DialogResult.OK Then txtStoreID.Text = .ID2
+            .Dispose()
 
         End With
     End Sub
