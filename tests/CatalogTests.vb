@@ -756,4 +756,20 @@ Public Class CatalogTests
         Assert.Equal(form, opened)
     End Sub
 
+    <Fact>
+    Public Sub ItemList_BalanceOfTheSelectedItemListsThatItemAlone()
+        Exec("DELETE FROM CL_tblItemList WHERE ItemID = 'T9BA'")
+        Exec("INSERT INTO CL_tblItemList (ItemID, ItemName1, ItemGrpID) VALUES ('T9BA', 'Hàng tồn', 'T9PG')")
+        Dim screen = OpenOn("CLI", "ItemID", "T9BA")
+        Dim grid = ListGrid(screen)
+        grid.SelectRow(grid.FocusedRowHandle)
+        Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabItem")
+        Dim items As String() = Nothing
+        OnDialog(Of Welvotro.AP.AP_frmItemInstant)(Sub(f)
+                                                       items = Lines("SELECT ItemID FROM CZ_tblItemList WHERE SessionID = '" & f.SessionID & "'")
+                                                       f.DialogResult = DialogResult.Cancel
+                                                   End Sub, Sub() tabs.GetType().GetMethod("RaiseHeaderButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(tabs, {tabs.CustomHeaderButtons.Cast(Of Object).Single(Function(b) "Bal".Equals(CObj(b).Tag))}))
+        Assert.Equal({"T9BA"}, items)
+    End Sub
+
 End Class
