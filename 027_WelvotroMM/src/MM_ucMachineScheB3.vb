@@ -330,24 +330,19 @@ Public Class MM_ucMachineScheB3
     Public Function DataSaveB2() As Boolean
         DataSaveB2 = True
 
-        'Set Row Changed
-        For _Num1 As Integer = 0 To PlanData.Rows.Count - 1
-            If PlanData.Rows(_Num1).RowState = DataRowState.Deleted Then Continue For
-            ' SetAdded is only allowed on Unchanged rows. Marking them makes every machine row go
-            ' through the save, not just edited ones.
-            If PlanData.Rows(_Num1).RowState = DataRowState.Unchanged Then PlanData.Rows(_Num1).SetAdded()
-            PlanData.Rows(_Num1).EndEdit()
-        Next
-
         Dim _Date As Date = Date1
         Dim _ColHeader As String = ""
 
         Do
             _ColHeader = JS_Date2Col(_Date)
             If Not (PlanData.Columns.Contains(_ColHeader)) Then GoTo 10
-            ' A day's save accepts the rows, so they are marked again for the next day.
-            For Each _Row As DataRow In PlanData.Rows
-                If _Row.RowState = DataRowState.Unchanged Then _Row.SetAdded()
+            'Set Row Changed: a day's save accepts the rows, so they are marked again before each day.
+            For _Num1 As Integer = 0 To PlanData.Rows.Count - 1
+                If PlanData.Rows(_Num1).RowState = DataRowState.Deleted Then Continue For
+                ' SetAdded is only allowed on Unchanged rows. Marking them makes every machine row go
+                ' through the save, not just edited ones.
+                If PlanData.Rows(_Num1).RowState = DataRowState.Unchanged Then PlanData.Rows(_Num1).SetAdded()
+                PlanData.Rows(_Num1).EndEdit()
             Next
             ' Stops at the first failed day; days already sent stay saved.
             If Not DataSaveB1(_Date, _ColHeader) Then Return False
