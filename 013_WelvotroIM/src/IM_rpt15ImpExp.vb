@@ -31,9 +31,13 @@ Public Class IM_rpt15ImpExp
             ' a stored layout keeps its own column set.
             .OptionsBehavior.AutoPopulateColumns = CType(IIf(.Columns.Count <= 0, True, False), Boolean)
             .OptionsBehavior.ReadOnly = True
-
+        End With
+        HideCost()
+    End Sub
+    Private Sub HideCost()
+        With dgbGrid
             ' In quantity-only mode the two cost amount columns are hidden after the layout is
-            ' applied, so a saved layout cannot show them again.
+            ' applied, so a saved layout cannot show them again, and after each grid run.
             If (DefaultIM.IsOnlyQty) Then
                 If .Columns("BCostAmt") IsNot Nothing Then .Columns("BCostAmt").Visible = False
                 If .Columns("CCostAmt") IsNot Nothing Then .Columns("CCostAmt").Visible = False
@@ -107,8 +111,7 @@ Public Class IM_rpt15ImpExp
         Select Case iReturn
             Case 2 'Xem trên Lưới
                 dgcGrid.DataSource = DataDetail
-                If DefaultIM.IsOnlyQty AndAlso dgbGrid.Columns("BCostAmt") IsNot Nothing Then dgbGrid.Columns("BCostAmt").Visible = False
-                If DefaultIM.IsOnlyQty AndAlso dgbGrid.Columns("CCostAmt") IsNot Nothing Then dgbGrid.Columns("CCostAmt").Visible = False
+                HideCost()
                 dgbGrid.ExpandAllGroups()
                 tabGrid.SelectedTabPage = pageGrid
                 ' The options panel hides only when rows came back, so an empty result leaves the
