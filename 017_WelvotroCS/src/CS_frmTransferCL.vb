@@ -96,6 +96,7 @@ Public Class CS_frmTransferCL
 
     Private Sub JS_PrintBar1_ClickPrint(sender As Object, e As EventArgs) Handles JS_PrintBar1.ClickPrint
         'Thực hiện Dời
+        If bgrWorker.IsBusy Then Return
         bgrWorker.RunWorkerAsync()
     End Sub
     'Thư viện
