@@ -53,6 +53,7 @@ Public Class CS_frmTransferHT
             dr = dgvList.GetDataRow(dgvList.GetSelectedRows(i))
             If ListExec(dr("MenuID")) Then
                 dr("ResultText") = "Chuyển thành công."
+                dr("IsError") = 0
             Else
                 dr("ResultText") = "Chuyển gặp lỗi"
                 dr("IsError") = 1
@@ -74,6 +75,7 @@ Public Class CS_frmTransferHT
     Private Sub JS_PrintBar1_ClickPrint(sender As Object, e As EventArgs) Handles JS_PrintBar1.ClickPrint
         ' With nothing selected, no background run starts.
         If dgvList.SelectedRowsCount <= 0 Then Exit Sub
+        If bgrWorker.IsBusy Then Exit Sub
         bgrWorker.RunWorkerAsync()
     End Sub
     Private Sub dgvList_CustomDrawCell(sender As Object, e As DevExpress.XtraGrid.Views.Base.RowCellCustomDrawEventArgs) Handles dgvList.CustomDrawCell
