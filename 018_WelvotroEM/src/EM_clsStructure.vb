@@ -131,7 +131,7 @@ Public Class EM_clsStructure
             vrow = Me.ListData.NewRow()
             JS_Data.JS_FixNull(vrow)
         Else
-            vrow = Me.ListData.Rows(Me.ListBind.Position)
+            vrow = CType(Me.ListBind.Current, DataRowView).Row
             ' AcceptChanges drops deleted rows, then the call repeats. It also clears the pending
             ' state of every other row in ListData.
             If vrow.RowState = DataRowState.Deleted _
