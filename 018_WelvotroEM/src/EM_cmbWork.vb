@@ -81,7 +81,7 @@ Public Class EM_cmbWork
     End Sub
     Private Sub ShowFind()
 
-        Dim Frm As New Welvotro.AP.AP_frmPrintListed
+        Using Frm As New Welvotro.AP.AP_frmPrintListed
         With Frm
             .Listed.IsMultiSelect = False
             .Listed.ListID = MenuID
@@ -98,6 +98,7 @@ Public Class EM_cmbWork
                 End If
             End If
         End With
+        End Using
 
     End Sub
 
@@ -112,7 +113,7 @@ Public Class EM_cmbWork
             ' Permission is checked before the form is built, so a refused user gets no form.
             If .IsRun = False Then Exit Sub
 
-            Dim Frm As New EM_frmWork
+            Using Frm As New EM_frmWork
             With Frm
                 .MenuAllow = mnuAllow
                 If .ShowDialog() = DialogResult.OK Then
@@ -127,6 +128,7 @@ Public Class EM_cmbWork
                     End If
                 End If
             End With
+            End Using
         End With
 
     End Sub
