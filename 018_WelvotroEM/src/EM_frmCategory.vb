@@ -168,13 +168,13 @@ Public Class EM_frmCategory
     Private Sub JS_ActionBar1_ClickUndo(Sender As Object, e As EventArgs) Handles JS_ActionBar1.ClickUndo
         Select Case iStatus
             Case 2 'Add
+                List.ListBind.RemoveAt(JS_ActionBar1.Position)
+                List.ListData.AcceptChanges()
                 If List.ListCount < 1 Then
                     iStatus = 0
                 Else
                     iStatus = 1
                 End If
-                List.ListBind.RemoveAt(JS_ActionBar1.Position)
-                List.ListData.AcceptChanges()
             Case 3 'Edit
                 iStatus = 1
                 List.ListEdit()
