@@ -353,7 +353,8 @@ Done:
         Dim isOK As Boolean = True
         List.DetailData.AcceptChanges()
 
-        If Not (dgvDetail.RowCount > 0) Then
+        If Not (dgvDetail.RowCount > 0) _
+        OrElse Not List.DetailData.Rows.Cast(Of DataRow)().Any(Function(r) Not (r("MachineID").Equals("") AndAlso r("WorkID").Equals(""))) Then
             With JS_Msg
                 .Msg1 = "Anh/Chị chưa nhập chi tiết chứng từ."
                 .Msg2 = "Please input detail"
@@ -512,7 +513,8 @@ Done:
         If iStatus > 1 Then Exit Sub
         If tabList.SelectedTabPage IsNot pageDoc Then Exit Sub
 
-        btnAutoID.Enabled = CBool(iStatus = 1)
+        cmbBranchID.DataBindings("Text").ReadValue()
+        btnAutoID.Enabled = CBool(iStatus = 1) AndAlso CBool(cmbBranchID.GetColumnValue("IsEdit", 0))
         DetailLoad()
     End Sub
 
@@ -863,7 +865,7 @@ Done:
         ' The import template is named after the menu ID, as MenuID.xlsx.
         Dim Excel As New AP_ImportExcel With {.Excel = MenuAllow.MenuID + ".xlsx"}
         If Excel.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
-            ' Any error from here jumps to L0, so the wait form is always closed. The error is not
+            ' Any error from here jumps to L0, so the wait form is always closed. The error is then
             ' shown from this handler.
             On Error GoTo L0
             JS_WaitFormShow()
@@ -873,6 +875,7 @@ Done:
 
 L0:
             JS_WaitFormClose()
+            If Err.Number <> 0 Then XtraMessageBox.Show(Err.Description)
         End If
         flpTools.Options.CloseOnOuterClick = True
     End Sub
