@@ -39,7 +39,7 @@ Partial Public Class EM_frmOrder : Inherits JS_Form
                 Else
                     If JS_IsNull(Row("StructureText"), "").Equals("") Then
                         Row.SetColumnError("StructureText", "Ô (Cell) này bắt buộc nhập.")
-                        dgvItem.Columns("StructureText").Visible = True
+                        dgvDetail.Columns("StructureText").Visible = True
                     End If
                     ' Object.Equals gives False for a DBNull ModelID, so a row with no model
                     ' stamped also fails. Rows picked under an earlier header model fail here
