@@ -279,7 +279,7 @@ Partial Public Class EM_frmOrder
         ' Outer-click closing is turned off while the work runs and turned back on afterwards.
         flpTools.Options.CloseOnOuterClick = False
         ' Any error jumps to L0, so the wait form still closes and outer-click closing is
-        ' restored. The error itself is not reported. A successful run also falls through to L0.
+        ' restored, and the error message is then shown. A successful run also falls through to L0.
         On Error GoTo L0
         JS_WaitFormShow()
         List.Detail_EWL(txtWorkID.Text)
@@ -289,8 +289,10 @@ Partial Public Class EM_frmOrder
         flpTools.HidePopup()
         tabDetail.SelectedTabPage = pageDetail
 L0:
+        Dim ErrMsg As String = Err.Description
         JS_WaitFormClose()
         flpTools.Options.CloseOnOuterClick = True
+        If ErrMsg <> "" Then MsgBox(ErrMsg, MsgBoxStyle.Exclamation, Me.Text)
     End Sub
     Private Sub btnEP_Click(sender As Object, e As EventArgs) Handles btnEP.Click
         If Not BefSave(1) Then Exit Sub
