@@ -52,7 +52,7 @@ Public Class EM_frmOrderGEM
         GridList()
         ListLoad()
         iStatus = 1
-        JS_ActionBar1.EditEnable = ListData.Rows.Count > 0
+        JS_ActionBar1.EditEnable = dgvList.DataRowCount > 0
     End Sub
 
 #Region "Action Bar"
