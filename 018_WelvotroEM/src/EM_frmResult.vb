@@ -387,6 +387,7 @@ Done:
                     dgvDetail.SetFocusedValue(_List.Item("ChildText1"))
                 End If
             End With
+            [Structure].Dispose()
         End If
     End Sub
     Private Sub dgvDetail_CopyDowned(row1 As DataRow, row2 As DataRow) Handles dgvDetail.CopyDowned
@@ -503,6 +504,7 @@ Done:
                     dgvItem.SetFocusedValue(_List.Item("ChildText1"))
                 End If
             End With
+            [Structure].Dispose()
         End If
     End Sub
     Private Sub dgvItem_CopyDowned(row1 As DataRow, row2 As DataRow) Handles dgvItem.CopyDowned
@@ -558,7 +560,8 @@ Done:
         ' lines being entered are not reloaded. Details load only while the document tab is shown.
         If Me.iStatus > 1 Then Return
         If Not Me.tabList.SelectedTabPage Is pageDoc Then Return
-        Me.btnAutoID.Enabled = Me.iStatus = 1
+        Me.cmbBranchID.DataBindings("Text").ReadValue()
+        Me.btnAutoID.Enabled = Me.iStatus = 1 AndAlso CBool(cmbBranchID.GetColumnValue("IsEdit", 0))
         DetailLoad()
     End Sub
     Private Sub tabList_SelectedPageChanged(ByVal sender As Object, ByVal e As DevExpress.XtraTab.TabPageChangedEventArgs) Handles tabList.SelectedPageChanged
@@ -637,6 +640,7 @@ Done:
                 .IsAuto = List.Trans.IsAuto
                 If .ShowDialog() = DialogResult.OK Then Me.txtResultID.Text = .EntryID2
             End With
+            ReID.Dispose()
         Else
             If BefSave(1) = False Then Return
             SetAutoID(True)
@@ -839,6 +843,10 @@ Done:
         dgcDetail.DataSource = List.DetailData
 L0:
         JS_WaitFormClose()
+        If Err.Number <> 0 Then
+            Me.txtMachineID.Text = ""
+            MsgBox(Err.Description, MsgBoxStyle.Exclamation)
+        End If
     End Sub
     Private Sub btnEOID_Click(sender As Object, e As EventArgs) Handles btnEOID.Click
         ' The order picker filters by branch and model, so both must be set first.
@@ -858,7 +866,7 @@ L0:
             List.ListWrite()
             EO_Load()
         End If
-
+        frm.Dispose()
     End Sub
     'MULTI
     Private Sub btnMulti_Click(sender As Object, e As EventArgs) Handles btnMulti.Click
@@ -877,16 +885,18 @@ L0:
                 _List = .SelectedList
                 For IRow As Integer = 0 To _List.Count - 1
                     List.ItemNew()
-                    ' This uses the last data row index as the grid row handle. That holds only
+                    ' This uses the last row index of the table's default view as the grid row
+                    ' handle, so deleted rows are not counted. That holds only
                     ' while the item grid is unsorted and unfiltered; AllowSort is off, and
                     ' StatusChanged clears sorting and filters. Setting the value through the grid
                     ' raises CellValueChanged, which fills the name, unit and the IsColor/IsSize
                     ' flags.
-                    dgvItem.SetRowCellValue(List.ItemData.Rows.Count - 1, "ItemID", _List(IRow))
+                    dgvItem.SetRowCellValue(List.ItemData.DefaultView.Count - 1, "ItemID", _List(IRow))
                 Next
                 Welvotro.Libs.JS_Data.JS_DelRow(List.ItemData, "ItemID", "", 4)
             End If
         End With
+        MultiSelected.Dispose()
         flpTools.Options.CloseOnOuterClick = True
     End Sub
 End Class
