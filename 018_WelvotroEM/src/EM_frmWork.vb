@@ -806,8 +806,8 @@ Public Class EM_frmWork
         ' The detail is checked and saved under a fresh SessionID before ItemGet fills the item
         ' grid.
         List.SessionID = Libs.JS_Funs.JS_NewID
-        If Me.IsCheckDetail = False Then Exit Sub
-        If List.DetailSave = False Then Exit Sub
+        If Me.IsCheckDetail = False Then Me.flpTools.Options.CloseOnOuterClick = True : Exit Sub
+        If List.DetailSave = False Then Me.flpTools.Options.CloseOnOuterClick = True : Exit Sub
         List.ItemGet()
         Me.dgcItem.DataSource = List.ItemData
 
@@ -831,6 +831,7 @@ Public Class EM_frmWork
                 Me.dgcDetail.DataSource = List.DetailData
 L0:
                 Libs.JS_Funs.JS_WaitFormClose()
+                If Err.Number <> 0 Then Me.JS_ActionBar1.MsgSet = Err.Description
 
             End If
         End With
