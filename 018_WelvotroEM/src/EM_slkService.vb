@@ -75,7 +75,7 @@ Public Class EM_slkService
         End Select
     End Sub
     Private Sub ShowFind()
-        Dim _frm As New AP_frmPrintList
+        Using _frm As New AP_frmPrintList
         With _frm
             .Listed.IsMultiSelect = False
             .Listed.ListID = MenuID
@@ -93,6 +93,7 @@ Public Class EM_slkService
                 End If
             End If
         End With
+        End Using
     End Sub
 #End Region
 
