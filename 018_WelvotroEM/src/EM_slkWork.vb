@@ -73,7 +73,7 @@ Public Class EM_slkWork
         End Select
     End Sub
     Private Sub ShowFind()
-        Dim _frm As New AP_frmPrintList
+        Using _frm As New AP_frmPrintList
         With _frm
             .Listed.IsMultiSelect = False
             .Listed.ListID = MenuID
@@ -91,6 +91,7 @@ Public Class EM_slkWork
                 End If
             End If
         End With
+        End Using
     End Sub
 #End Region
 
