@@ -87,12 +87,18 @@ Public Module FA_Menu
             If T.BaseType Is GetType(JS_Form) Then
                 Try
                     Dim mForm = TryCast(Activator.CreateInstance(Type.GetType(T.FullName)), JS_Form)
-                    With mForm.Lang
-                        .GetText(mForm)
-                        If Not .LangDel Then Exit Sub
-                        If Not .LangSave Then Exit Sub
-                    End With
-                    mForm.Close()
+                    Try
+                        With mForm.Lang
+                            .GetText(mForm)
+                            If Not .LangDel Then Exit Sub
+                            If Not .LangSave Then Exit Sub
+                        End With
+                    Finally
+                        If mForm IsNot Nothing Then
+                            mForm.Close()
+                            mForm.Dispose()
+                        End If
+                    End Try
                 Catch ex As Exception
                 End Try
             End If
