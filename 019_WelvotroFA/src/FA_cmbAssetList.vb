@@ -114,6 +114,7 @@ Public Class FA_cmbAssetList
           ComboX.EditValue = .EntryID
         End If
       End If
+      .Dispose()
     End With
   End Sub
 
@@ -143,6 +144,7 @@ Public Class FA_cmbAssetList
           End If
         End If
       End With
+      FM.Dispose()
     End With
   End Sub
 
