@@ -591,7 +591,7 @@ Public Class FA_frmAdjust
         If iStatus > 1 Then Return
         If Not (Me.tabList.SelectedTabPage Is pageDoc) Then Return
 
-        btnAutoID.Enabled = (iStatus = 1)
+        btnAutoID.Enabled = (iStatus = 1) AndAlso CBool(cmbBranchID.GetColumnValue("IsEdit"))
         DetailLoad()
     End Sub
 
@@ -794,7 +794,7 @@ Public Class FA_frmAdjust
         Select Case iStatus
             Case 2
                 ' The status is taken before RemoveAt drops the unsaved new row.
-                iStatus = IIf(List.ListCount >= 1, 1, 0)
+                iStatus = IIf(List.ListCount > 1, 1, 0)
                 List.ListBind.RemoveAt(JS_ActionBar1.Position)
                 List.ListData.AcceptChanges()
 
