@@ -710,7 +710,7 @@ Public Class FA_frmAssetBal
         ' the document.
         Select Case iStatus
             Case Libs.iStatus.Add
-                If List.ListCount() >= 1 Then
+                If List.ListCount() > 1 Then
                     iStatus = Libs.iStatus.Read
                 Else
                     iStatus = Libs.iStatus.Empty
@@ -887,6 +887,7 @@ Public Class FA_frmAssetBal
 
 L0:
                 Libs.JS_Funs.JS_WaitFormClose()
+                If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation)
             End If
         End With
 
