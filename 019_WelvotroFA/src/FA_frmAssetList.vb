@@ -311,7 +311,7 @@ Public Class FA_frmAssetList
     Private Sub JS_ActionBar1_ClickUndo(Sender As Object, e As EventArgs) Handles JS_ActionBar1.ClickUndo
         Select Case iStatus
             Case 2
-                iStatus = IIf(List.ListCount() < 1, 0, 1)
+                iStatus = IIf(List.ListCount() < 2, 0, 1)
                 ' The unsaved new row is removed and accepted, so it does not remain as an added
                 ' row.
                 List.ListBind.RemoveAt(JS_ActionBar1.Position)
