@@ -235,6 +235,7 @@ Public Class FA_frmDepreciation
       End With
 
       JS_ActionBar1.Msg = JS_Msg
+      Return False
     End If
 
     dgvDetail.ErrorReset()
