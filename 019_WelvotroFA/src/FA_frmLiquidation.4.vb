@@ -51,7 +51,7 @@ Partial Public Class FA_frmLiquidation
                 End Select
             Case "InvQty", "SellUnit", "OrglAmt", "BaseAmt", "PercentDis", "OrglAmtDis", "BaseAmtDis", "VatID", "OrglAmtVat", "BaseAmtVat"
                 'Nếu có sửa đối Hệ thống phải tính toán lại
-                On Error GoTo NextMove
+                On Error GoTo CalcError
                 ' The flag is set below because CalcAmt can change other amount columns of the
                 ' same row, which raises this event again. A call that arrives while the flag is
                 ' set exits here, before NextMove, so it does not clear the flag the outer call
@@ -68,7 +68,10 @@ Partial Public Class FA_frmLiquidation
 
                 'Cập nhật Foter
                 dgvDetail.UpdateSummary()
-' Both branches reach this label, and the AssetID branch jumps here too. The flag is cleared on
+                GoTo NextMove
+CalcError:
+                XtraMessageBox.Show(Err.Description)
+' Both branches reach this label, and the AssetID branch and the error handler lead here too. The flag is cleared on
 ' every path that passed the guard.
 NextMove:
                 Calc.IsCalculating = False
@@ -142,7 +145,7 @@ NextMove:
         If iStatus > 1 Then Exit Sub
         If tabList.SelectedTabPage IsNot pageDoc Then Exit Sub
 
-        btnAutoID.Enabled = (iStatus = 1)
+        btnAutoID.Enabled = (iStatus = 1) AndAlso cmbBranchID.GetColumnValue("IsEdit")
         Call DetailLoad()
     End Sub
     Private Sub cldDocumentDate_DateTimeChanged(sender As Object, e As EventArgs) Handles cldDocumentDate.DateTimeChanged
@@ -431,7 +434,7 @@ NextMove:
     Private Sub JS_ActionBar1_ClickUndo(ByVal Sender As System.Object, ByVal e As System.EventArgs) Handles JS_ActionBar1.ClickUndo
         Select Case iStatus
             Case 2
-                iStatus = IIf(List.ListCount >= 1, 1, 0)
+                iStatus = IIf(List.ListCount > 1, 1, 0)
                 List.ListBind.RemoveAt(JS_ActionBar1.Position)
                 List.ListData.AcceptChanges()
             Case 3
