@@ -88,8 +88,11 @@ Partial Public Class FA_frmLiquidation
             dgcDetail.DataSource = List.DetailData
             flpTools.HidePopup()
 L0:
+            Dim sErr As String = If(Err.Number = 0, "", Err.Description)
             JS_WaitFormClose()
+            If sErr <> "" Then MsgBox(sErr, MsgBoxStyle.Exclamation)
         End If
+        dlgExcel.Dispose()
         Me.flpTools.Options.CloseOnOuterClick = True
     End Sub
 
