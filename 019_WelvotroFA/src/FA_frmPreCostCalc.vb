@@ -219,7 +219,7 @@ Public Class FA_frmPreCostCalc
             For i As Integer = 0 To .Rows.Count - 1
                 .Rows(i).ClearErrors()
 
-                If .Rows(i).Item("AlloAcctID").Equals("") Then
+                If JS_Funs.JS_IsNull(.Rows(i).Item("AlloAcctID"), "").Equals("") Then
                     .Rows(i).SetColumnError("AlloAcctID", "Ô (Cell) này bắt buộc nhập.")
                     ' The column is made visible so the error mark can be seen even if the grid
                     ' layout hides that column.
