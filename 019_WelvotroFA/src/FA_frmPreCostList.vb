@@ -88,8 +88,8 @@ Public Class FA_frmPreCostList
         With List.ListData
             For i As Int32 = 0 To .Rows.Count - 1
                 .Rows(i).ClearErrors()     'Xóa lỗi của dòng i trước trong bảng Table
-                If .Rows(i)("PeriodID").Equals("") Then .Rows(i).SetColumnError("PeriodID", "Ô (Cell) này bắt buộc nhập.")
-                If .Rows(i)("AlloAcctID").Equals("") Then .Rows(i).SetColumnError("AlloAcctID", "Ô (Cell) này bắt buộc nhập.")
+                If JS_IsNull(.Rows(i)("PeriodID"), "").Equals("") Then .Rows(i).SetColumnError("PeriodID", "Ô (Cell) này bắt buộc nhập.")
+                If JS_IsNull(.Rows(i)("AlloAcctID"), "").Equals("") Then .Rows(i).SetColumnError("AlloAcctID", "Ô (Cell) này bắt buộc nhập.")
                 ' Zero or negative remaining life counts as missing.
                 If .Rows(i)("PreLife") <= 0 Then .Rows(i).SetColumnError("PreLife", "Ô (Cell) này bắt buộc nhập.")
                 If .Rows(i)("IsProj") = 1 Then
