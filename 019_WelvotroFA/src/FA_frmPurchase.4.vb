@@ -27,7 +27,7 @@ Partial Public Class FA_frmPurchase
 			Case "AssetID"
 				Dim Cbo = TryCast(dgvDetail.Columns(e.Column.Name).ColumnEdit, JS_ComboX)
 				If Cbo Is Nothing Then Exit Sub
-				Dim CurStr As String = dgvDetail.GetRowCellValue(e.RowHandle, e.Column.Name)
+				Dim CurStr As String = Convert.ToString(dgvDetail.GetRowCellValue(e.RowHandle, e.Column.Name))
 				Dim CurRow = Cbo.GetDataSourceRowByKeyValue(CurStr)
 				' A key not found in the combo's data source leaves the line unchanged.
 				If CurRow Is Nothing Then Exit Sub
@@ -121,7 +121,7 @@ ComputeEnd:
 		' During add or edit the detail is loaded by the action handlers, not by key changes.
 		If iStatus > 1 Then Exit Sub
 		If tabList.SelectedTabPage Is pageDoc Then
-			btnAutoID.Enabled = iStatus = 1
+			btnAutoID.Enabled = iStatus = 1 AndAlso cmbBranchID.GetColumnValue("IsEdit")
 			DetailLoad()
 		End If
 	End Sub
@@ -400,7 +400,8 @@ ComputeEnd:
 	Private Sub JS_ActionBar1_ClickUndo(ByVal Sender As System.Object, ByVal e As System.EventArgs) Handles JS_ActionBar1.ClickUndo
 		Select Case iStatus
 			Case 2
-				If List.ListCount < 1 Then
+				' The count still includes the added row, which is removed below.
+				If List.ListCount < 2 Then
 					iStatus = 0
 				Else
 					iStatus = 1
