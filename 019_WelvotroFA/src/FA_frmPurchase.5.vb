@@ -100,7 +100,9 @@ Partial Public Class FA_frmPurchase
 
 z:
             JS_WaitFormClose()
+            If Err.Number <> 0 Then MessageBox.Show(Err.Description)
         End If
+        frm.Dispose()
         flpTools.Options.CloseOnOuterClick = True
     End Sub
 
