@@ -318,7 +318,7 @@ Finish:
 		' are being entered and must not be reloaded.
 		If iStatus > 1 Then Exit Sub
 		If tabList.SelectedTabPage IsNot pageDoc Then Exit Sub
-		btnAutoID.Enabled = (iStatus = 1)
+		btnAutoID.Enabled = (iStatus = 1) AndAlso CType(cmbBranchID.GetColumnValue("IsEdit"), Boolean)
 		DetailLoad()
 	End Sub
 	Private Sub tabList_SelectedPageChanged(sender As Object, e As DevExpress.XtraTab.TabPageChangedEventArgs) Handles tabList.SelectedPageChanged
@@ -455,7 +455,7 @@ Finish:
 		Select Case iStatus
 			Case 2
 				' The new status is decided before the unsaved new row is removed.
-				If List.ListCount < 1 Then
+				If List.ListCount <= 1 Then
 					iStatus = 0
 				Else
 					iStatus = 1
