@@ -187,7 +187,7 @@ Partial Public Class FA_frmReturn
 
         ' A document must have at least one detail line. Row 0 is read just below, so this check
         ' has to stay ahead of that read.
-        If Not (Me.dgvDetail.RowCount > 0) Then
+        If Not (Me.dgvDetail.RowCount > 0) OrElse (List.DetailData.Rows.Count = 1 AndAlso List.DetailData.Rows(0).Item("AssetID").Equals("")) Then
             With JS_Common.JS_Msg
                 .Msg1 = "Anh/Chị chưa nhập chi tiết chứng từ."
                 .Msg2 = "Please input detail"
