@@ -448,7 +448,7 @@ L0:
         Select Case iStatus
             ' The status is set from ListCount before the unsaved row at Position is removed.
             Case 2  'Add
-                If List.ListCount >= 1 Then
+                If List.ListCount > 1 Then
                     iStatus = 1
                 Else
                     iStatus = 0
