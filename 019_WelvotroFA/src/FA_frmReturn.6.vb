@@ -101,8 +101,11 @@ Partial Public Class FA_frmReturn
 #If Not DEBUG Then
 EndProc:
 #End If
+            Dim ErrMsg As String = Err.Description
             Call JS_WaitFormClose()
+            If ErrMsg <> "" Then MsgBox(ErrMsg, MsgBoxStyle.Exclamation)
         End If
+        Import.Dispose()
         flpTools.Options.CloseOnOuterClick = True
     End Sub
 End Class
