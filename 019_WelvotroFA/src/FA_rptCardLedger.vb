@@ -139,9 +139,10 @@ Public Class FA_rptCardLedger : Inherits JS_Form
                 .SqlParaAdd("@OutputName", JS_Common.JS_OutputName)
                 DataDetail = .ReturnDataTable
             End With
-            ' Any exception leaves _Return False, and Print then stops without showing anything.
+            ' Any exception leaves _Return False, and Print then stops without showing a report.
             If DataDetail Is Nothing = False Then _Return = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
         Return _Return
