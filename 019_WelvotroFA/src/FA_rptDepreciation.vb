@@ -124,8 +124,8 @@ Public Class FA_rptDepreciation
         ' The table is reset first so that a failed RunSP leaves an empty result rather than the
         ' previous one.
         DataDetail = New DataTable
-        ' RunSP returns False only when the call throws or yields Nothing; the exception is
-        ' swallowed and nothing is shown to the user.
+        ' RunSP returns False only when the call throws or yields Nothing; the exception
+        ' message is shown to the user.
         If Not RunSP() Then Exit Sub
         Select Case _iReturn
             Case 2
@@ -181,6 +181,7 @@ Public Class FA_rptDepreciation
             End With
             If Not DataDetail Is Nothing Then vReturn = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return vReturn
     End Function
