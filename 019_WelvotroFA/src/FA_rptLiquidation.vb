@@ -61,7 +61,7 @@ Public Class FA_rptLiquidation
 
     ''' <summary>
     ''' Runs the query and then shows the result as a report, a grid or a pivot. It stops silently
-    ''' if the branch or account selection is not accepted or if the query fails.
+    ''' if the branch or account selection is not accepted, and after an error message if the query fails.
     ''' </summary>
     Private Sub Print(ByVal _iReturn As Byte)         ' 1: In    2: Xem Grid   3: Xem Pivot
         'Kiểm tra lưới
@@ -87,8 +87,8 @@ Public Class FA_rptLiquidation
 
         'Sét DS
         DataDetail = New DataTable
-        ' RunSP swallows every exception and returns False, so a failed query ends here with no
-        ' message.
+        ' RunSP shows the error of any exception and returns False, so a failed query ends here
+        ' after that message.
         If Me.RunSP = False Then Return
 
         Select Case _iReturn
@@ -142,6 +142,7 @@ Public Class FA_rptLiquidation
             ' An empty table still counts as success; only Nothing fails.
             If Not DataDetail Is Nothing Then RunSP = True
         Catch ex As Exception
+            XtraMessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 
