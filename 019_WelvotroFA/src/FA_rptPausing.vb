@@ -125,8 +125,8 @@ Public Class FA_rptPausing
         End Select
     End Sub
     ''' <summary>
-    ''' Returns True only when a table came back. Any exception also yields False, and no message is
-    ''' shown here.
+    ''' Returns True only when a table came back. Any exception also yields False, after its message
+    ''' is shown here.
     ''' </summary>
     Public Function RunSP() As Boolean
         RunSP = False
@@ -152,6 +152,7 @@ Public Class FA_rptPausing
                 RunSP = True
             End If
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
     End Function
 #End Region
