@@ -182,7 +182,7 @@ Public Class FA_rptPreCostAllo
             End With
             If Not DataDetail Is Nothing Then _Result = True
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return _Result
     End Function
