@@ -85,7 +85,7 @@ Public Class FR_clsFastReport
         Me.FRField.FilePath = My.Application.Info.DirectoryPath & "\Report\" & IIf(Me.FRField.FolderName.Equals(""), "", Me.FRField.FolderName & "\") & Me.FRField.FileName
         Dim _Byte() As Byte = Nothing
         _Byte = Me.FRField.FileSource
-        Call JS_Funs.JS_Byte2File(_Byte, Me.FRField.FilePath)
+        If _Byte IsNot Nothing Then Call JS_Funs.JS_Byte2File(_Byte, Me.FRField.FilePath)
 
         ' Success means the file is present at the path afterwards, not that the write call
         ' succeeded.
@@ -226,9 +226,11 @@ Public Class FR_clsFastReportField
             Me.PageLeft = _Table.Rows(0).Item("PaperLeft")
             Me.PaperSource = _Table.Rows(0).Item("PaperSource")
 
-            ' A null FileSource leaves the property as it was.
+            ' A null FileSource sets the property to Nothing.
             If _Table.Rows(0).Item("FileSource") Is DBNull.Value = False Then
                 Me.FileSource = _Table.Rows(0).Item("FileSource")
+            Else
+                Me.FileSource = Nothing
             End If
         End If
     End Sub
@@ -353,7 +355,7 @@ Public Class FR_clsFastReportLang
 
     Private Sub LangSet()
         For Each _Row As DataRow In Me.ListData.Rows
-            Dim _TextR As FastReport.TextObject = CType(Me.Report.FindObject(_Row.Item("ObjectName")), FastReport.TextObject)
+            Dim _TextR As FastReport.TextObject = TryCast(Me.Report.FindObject(_Row.Item("ObjectName")), FastReport.TextObject)
 
             If _TextR Is Nothing = False Then
                 ' NullValue carries the second-language text so that LangGet can read it back
