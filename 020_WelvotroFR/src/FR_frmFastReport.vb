@@ -30,6 +30,7 @@ Public Class FR_frmFastReport
         txtReportTitle2.Text = FReport.FRField.ReportTitle2
         txtFolderName.Text = FReport.FRField.FolderName
         txtFileName.Text = FReport.FRField.FileName
+        ReportFile = FReport.FRField.FileName
         txtCZID.Text = FReport.FRField.CZID
         nudiRow.Value = FReport.FRField.iRow
 
@@ -88,7 +89,7 @@ Public Class FR_frmFastReport
             If result = Windows.Forms.DialogResult.OK Then
                 txtFileName.Text = .FileName
                 ' ReportFile holds only the file name, while the text box shows the full path. It
-                ' is set only here.
+                ' is set here and when the record loads.
                 Me.ReportFile = .SafeFileName
 
             End If
@@ -141,12 +142,13 @@ Public Class FR_frmFastReport
             iRow = dgvList.FocusedRowHandle
         End If
 
-        Dim f As New FR_frmFastReportSQL
-        With f
-            .MRowID = Me.MRowID
-            .Position = iRow
-            .ShowDialog()
-        End With
+        Using f As New FR_frmFastReportSQL
+            With f
+                .MRowID = Me.MRowID
+                .Position = iRow
+                .ShowDialog()
+            End With
+        End Using
 
         ' Reload after the editor closes so the list shows its changes.
         SQLLoad()
