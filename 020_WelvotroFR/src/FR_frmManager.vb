@@ -138,7 +138,7 @@ Public Class FR_frmManager
     End Sub
     Private Sub dgvDetail_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgvDetail.DoubleClick
         Dim i As Integer = -1
-        If dgvDetail.FocusedRowHandle > 0 Then i = dgvDetail.FocusedRowHandle
+        If dgvDetail.FocusedRowHandle >= 0 Then i = dgvDetail.FocusedRowHandle
         With New FR_frmFastReportSQL
             .MRowID = txtMRowID.Text
             .Position = i
@@ -152,6 +152,8 @@ Public Class FR_frmManager
     ''' step with the selected template.
     ''' </summary>
     Private Sub txtMRowID_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMRowID.TextChanged
+        Dim bFileName As System.Windows.Forms.Binding = txtFileName.DataBindings("Text")
+        If bFileName IsNot Nothing Then bFileName.ReadValue()
         Report.FRField.FileName = txtFileName.Text
         SQLLoad()
     End Sub
