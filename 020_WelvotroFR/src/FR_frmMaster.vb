@@ -528,7 +528,10 @@ Public Class FR_frmMaster
             .Msg1 = "Anh/Chị xác nhận có chắc chắn muốn xóa mẫu báo cáo này không?"
             .Msg2 = "Are you sure want to delete this report?"
         End With
-        If Libs.JS_Funs.JS_MsgBox(Libs.JS_Common.JS_Msg.Msg, MsgBoxStyle.YesNo, Libs.JS_MsgImage.Information, Libs.JS_MsgButton.Button1) = DialogResult.No Then Exit Sub
+        If Libs.JS_Funs.JS_MsgBox(Libs.JS_Common.JS_Msg.Msg, MsgBoxStyle.YesNo, Libs.JS_MsgImage.Information, Libs.JS_MsgButton.Button1) = DialogResult.No Then
+            flpList.Options.CloseOnOuterClick = True
+            Exit Sub
+        End If
         PrintFR.InfoFR.FRField.MRowID = lblMRowID.Text
         ' The list is reloaded only when DataDel reports success.
         If PrintFR.InfoFR.FRField.DataDel Then ReportList()
