@@ -33,6 +33,7 @@ Public Class MenuFR
             With New FR_frmPivotList
                 .Pivot = _Pivot
                 .ShowDialog()
+                .Dispose()
             End With
         Else
             _Pivot.PivotAdd()
