@@ -357,12 +357,12 @@ Public Class GA_frmAllocate
     Private Sub JS_ActionBar1_ClickUndo(Sender As Object, e As EventArgs) Handles JS_ActionBar1.ClickUndo
         Select Case iStatus
             Case 2
+                List.ListBind.RemoveAt(JS_ActionBar1.Position) : List.ListData.AcceptChanges()
                 If List.ListCount < 1 Then
                     iStatus = 0
                 Else
                     iStatus = 1
                 End If
-                List.ListBind.RemoveAt(JS_ActionBar1.Position) : List.ListData.AcceptChanges()
             Case 3
                 iStatus = 1 : List.ListData.RejectChanges() : List.ListEdit()
         End Select
