@@ -115,7 +115,8 @@ Public Class GA_frmChecking
             'Nếu có dữ liệu
             If Not DataList Is Nothing Then RunSP = True
         Catch ex As Exception
-
+            If Not DataList Is Nothing Then DataList.Clear()
+            JS_ShowAlert(Me, ex.Message, "Thông báo . . .")
         End Try
     End Function
 
@@ -140,7 +141,8 @@ Public Class GA_frmChecking
             If Not DataDetail Is Nothing Then DetailLoad = True
 
         Catch ex As Exception
-
+            If Not DataDetail Is Nothing Then DataDetail.Clear()
+            JS_ShowAlert(Me, ex.Message, "Thông báo . . .")
         End Try
     End Function
 
