@@ -251,6 +251,7 @@ Partial Public Class GA_frmEntry
                         End If
 
                     End With
+                    flv.Dispose()
 
                 Else    '-Tim Don Can Tru
                     Dim flB As New AP.AP_frmDebtBal
