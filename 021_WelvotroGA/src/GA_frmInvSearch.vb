@@ -55,11 +55,10 @@ Public Class GA_frmInvSearch
                 DataList = .ReturnDataTable()
             End With
 
-            ' Any exception skips this line and returns False, so btnOK keeps the previous results
-            ' in the grid.
+            ' Any exception skips this line and returns False, after showing the error.
             If DataList IsNot Nothing Then bReturn = True
         Catch ex As Exception
-
+            XtraMessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return bReturn
     End Function
@@ -89,6 +88,8 @@ Public Class GA_frmInvSearch
             dgcList.DataSource = DataList
             ' Results are grouped; expanding shows every matching row at once.
             dgvList.ExpandAllGroups()
+        Else
+            dgcList.DataSource = Nothing
         End If
     End Sub
 
