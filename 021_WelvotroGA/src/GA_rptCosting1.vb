@@ -63,7 +63,7 @@ Public Class GA_rptCosting1
             .OptionText = AP_Branch1.TextSelected + AP_AcctListed.TextSelected + AP_ProjListed.TextSelected + AP_JobListed.TextSelected + AP_CostListed1.TextSelected
         End With
 
-        ' RunSP runs for every mode. If it fails, nothing is shown and no message is given.
+        ' RunSP runs for every mode. If it fails, the error message is shown and nothing else.
         DataDetail = New DataTable
         If RunSP() = False Then Exit Sub
 
@@ -128,9 +128,10 @@ Public Class GA_rptCosting1
                 .SqlParaAdd("@OutputName", JS_OutputName)
                 DataDetail = .ReturnDataTable
             End With
-            ' Any exception, or a Nothing result, returns False. Exceptions are swallowed here.
+            ' Any exception, or a Nothing result, returns False. Exceptions are reported to the user here.
             If DataDetail IsNot Nothing Then iReturn = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
         Return iReturn
