@@ -116,8 +116,8 @@ Public Class GA_rptCosting2
         End Select
     End Sub
     ''' <summary>
-    ''' Returns True only when a non-null table came back. Any exception is swallowed, and the
-    ''' result stays False.
+    ''' Returns True only when a non-null table came back. Any exception is shown to the user,
+    ''' and the result stays False.
     ''' </summary>
     Public Function RunSP() As Boolean
         RunSP = False
@@ -142,7 +142,7 @@ Public Class GA_rptCosting2
             End With
             If DataDetail IsNot Nothing Then RunSP = True
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 #Region "Event"
