@@ -98,7 +98,7 @@ Public Class GA_rptCosting9
             .iData = AP_iData1.Value
             .OptionText = AP_Branch1.TextSelected + AP_AcctListed.TextSelected + AP_ProjListed.TextSelected + AP_JobListed.TextSelected + AP_CostListed1.TextSelected
         End With
-        ' When the run fails, Print exits without opening any view or message.
+        ' When the run fails, Print exits without opening any view; RunSP shows any exception.
         If Not RunSP(_FR) Then Exit Sub
         Select Case _iReturn
             Case 2
@@ -122,8 +122,8 @@ Public Class GA_rptCosting9
     End Sub
 
     ''' <summary>
-    ''' Returns False when any exception is thrown or no table comes back. The exception itself is
-    ''' discarded.
+    ''' Returns False when any exception is thrown or no table comes back. The exception message is
+    ''' shown to the user.
     ''' </summary>
     Private Function RunSP(ByVal _FR As JS_ParaFR) As Boolean
         Dim _return As Boolean = False
@@ -151,6 +151,7 @@ Public Class GA_rptCosting9
                 _return = True
             End If
         Catch ex As Exception
+            System.Windows.Forms.MessageBox.Show(ex.Message, Me.Text, System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
         End Try
 
         Return _return
