@@ -124,6 +124,7 @@ Public Class GA_rptFReportBS
                 bReturn = True
             End If
         Catch ex As Exception
+            XtraMessageBox.Show(Me, ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return bReturn
     End Function
