@@ -98,8 +98,8 @@ Public Class GA_rptFReportBSA
     End Sub
 
     ''' <summary>
-    ''' Returns True only when a table comes back. Any exception gives False, and Print then stops
-    ''' without a message.
+    ''' Returns True only when a table comes back. Any exception is shown in a message and gives
+    ''' False, and Print then stops.
     ''' </summary>
     Public Function RunSP() As Boolean
         RunSP = False
@@ -122,7 +122,7 @@ Public Class GA_rptFReportBSA
             If Not DataList Is Nothing Then RunSP = True
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 
