@@ -170,6 +170,7 @@ Public Class GA_rptFReportCF
                     .CodeID = nRow("CodeID")
                     .CodeName = nRow("Content1")
                     .ShowDialog(Me)
+                    .Dispose()
                 End With
             End If
         End If
