@@ -41,8 +41,7 @@ Public Class GA_rptFReportPL
         End With
 
         DataDetail = New DataTable
-        ' RunSP swallows its own errors and returns False. The screen then simply does nothing,
-        ' with no message.
+        ' RunSP shows its own errors and returns False. The screen then does nothing more.
         If Not RunSP() Then Return
         Select Case _iReturn
             Case 2
@@ -97,6 +96,7 @@ Public Class GA_rptFReportPL
             ' Success means only that a table came back; it may still have no rows.
             If DataDetail IsNot Nothing Then Flag = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return Flag
     End Function
