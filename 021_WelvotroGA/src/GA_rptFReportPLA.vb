@@ -97,7 +97,7 @@ Public Class GA_rptFReportPLA
 
     Function RunSP() As Boolean
         RunSP = False
-        ' Any error is swallowed and returns False, so Print stops without a message.
+        ' Any error is shown to the user and returns False, so Print stops.
         Try
             With JS_SVR
                 .SqlCmdType = CommandType.StoredProcedure
@@ -117,6 +117,7 @@ Public Class GA_rptFReportPLA
             '-Dropdown
             If Not DataList Is Nothing Then RunSP = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 
