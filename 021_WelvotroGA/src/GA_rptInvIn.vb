@@ -115,13 +115,13 @@ Public Class GA_rptInvIn
                     .PivotStr = "SELECT * FROM [z" & JS_OutputName & "_GA_tmpInvIn2]"
                 End With
                 MenuFR.PivotShow(oPivot)
-            Case Else
+            Case 1
                 MenuFR.ReportShow(ParaFR)
         End Select
     End Sub
 
     ''' <summary>
-    ''' There is no explicit False return, so an exception (swallowed here) or a Nothing table both
+    ''' There is no explicit False return, so an exception (reported here) or a Nothing table both
     ''' return False, and Print stops before showing anything.
     ''' </summary>
     Private Function RunSP() As Boolean
@@ -142,6 +142,7 @@ Public Class GA_rptInvIn
             End With
             If DataList IsNot Nothing Then Return True
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
     End Function
 
@@ -155,7 +156,9 @@ Public Class GA_rptInvIn
     Private Sub HTKK()
         On Error GoTo L0
         JS_WaitFormShow()
+        DataList = Nothing
         Print(0)
+        If DataList Is Nothing Then GoTo L0
 
         Dim oHTKK As New HTKK33X
         With oHTKK
