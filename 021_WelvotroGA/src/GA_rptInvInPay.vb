@@ -88,7 +88,10 @@ Public Class GA_rptInvInPay : Inherits JS_Form
         End With
         ' Start from an empty table so a failed call leaves no earlier results in DataDetail.
         DataDetail = New DataTable
-        If Not RunSP() Then Exit Sub
+        If Not RunSP() Then
+            If _iReturn = 2 Then dgcGrid.DataSource = Nothing
+            Exit Sub
+        End If
 
         Select Case _iReturn
             Case 2  'Grid
@@ -123,8 +126,8 @@ Public Class GA_rptInvInPay : Inherits JS_Form
     End Sub
 
     ''' <summary>
-    ''' Returns False when the call throws or returns no table; the error is swallowed and Print
-    ''' simply stops.
+    ''' Returns False when the call throws or returns no table; the error is shown and Print
+    ''' stops.
     ''' </summary>
     Public Function RunSP() As Boolean
         RunSP = False
@@ -147,6 +150,7 @@ Public Class GA_rptInvInPay : Inherits JS_Form
                 RunSP = True
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 
