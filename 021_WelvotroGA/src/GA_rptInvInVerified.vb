@@ -88,8 +88,8 @@ Public Class GA_rptInvInVerified
         End With
         DataDetail = New DataTable
 
-        ' RunSP returns False on any exception or a Nothing table, and the screen then stays as it
-        ' was with no message.
+        ' RunSP returns False on any exception (after showing its message) or a Nothing table, and
+        ' the screen then stays as it was.
         If Not RunSP() Then Exit Sub
         Select Case _iReturn
             Case 2
@@ -153,7 +153,7 @@ Public Class GA_rptInvInVerified
             End With
             If DataDetail IsNot Nothing Then RunSP = True
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 
