@@ -172,8 +172,8 @@ Public Class GA_rptInvInt
     End Sub
 
     ''' <summary>
-    ''' Returns True only when the call gives back a table. Any exception is swallowed, which leaves
-    ''' the result False and Print stops without changing the view.
+    ''' Returns True only when the call gives back a table. Any exception is shown to the user, which
+    ''' leaves the result False and Print stops without changing the view.
     ''' </summary>
     Function RunSP() As Boolean
         RunSP = False
@@ -194,6 +194,7 @@ Public Class GA_rptInvInt
             End With
             If DataDetail IsNot Nothing Then RunSP = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 #End Region
