@@ -133,8 +133,8 @@ Public Class GA_rptInvOutPay
     Public Property ParaFR As New Libs.JS_ParaFR
 
     ''' <summary>
-    ''' Any exception is swallowed and reported as False, as is a Nothing table, so callers only
-    ''' learn that the run failed, not why.
+    ''' Any exception is shown to the user and reported as False; a Nothing table is also reported
+    ''' as False.
     ''' </summary>
     Public Function RunSP() As Boolean
         Dim _Value As Boolean = False
@@ -156,6 +156,7 @@ Public Class GA_rptInvOutPay
             End With
             If DataDetail IsNot Nothing Then _Value = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return _Value
     End Function
