@@ -166,8 +166,8 @@ Public Class GA_rptInvStatusOM
 #End Region
 #Region " Me Region "
     ''' <summary>
-    ''' Returns False with no message if the procedure throws or returns Nothing. Callers then stop
-    ''' silently.
+    ''' Returns False if the procedure throws (the error is shown) or returns Nothing. Callers then
+    ''' stop.
     ''' </summary>
     Public Function RunSP() As Boolean
         Dim bReturn As Boolean = False
@@ -192,6 +192,7 @@ Public Class GA_rptInvStatusOM
             End With
             If Not DataDetail Is Nothing Then bReturn = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return bReturn
     End Function
