@@ -97,8 +97,8 @@ Public Class GA_rptInvStatusPM
         End With
         '   ===============================================
         DataDetail = New DataTable
-        ' RunSP swallows every exception and returns False, so a failed query ends here with no
-        ' message and no view shown.
+        ' RunSP shows the error and returns False, so a failed query ends here with no view
+        ' shown.
         If Not RunSP() Then Exit Sub
         Select Case _iReturn
             Case 2 '   View grid
@@ -154,7 +154,7 @@ Public Class GA_rptInvStatusPM
             End With
             If DataDetail IsNot Nothing Then bRet = True
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return bRet
     End Function
