@@ -107,7 +107,7 @@ Public Class GA_rptInvStatusSM
 
         '----------------- Run SP ---------------
         DataDetail = New DataTable
-        ' If RunSP fails, the table stays empty and nothing is shown, with no message.
+        ' If RunSP fails, the table stays empty and nothing is shown.
         If Not RunSP() Then Exit Sub
         '----------------- End SP  -----------
         Select Case _iReturn
@@ -145,8 +145,8 @@ Public Class GA_rptInvStatusSM
     End Sub
 
     ''' <summary>
-    ''' Runs the report procedure with the filters in ParaFR. Returns False when it throws, because
-    ''' the exception is swallowed, or when it returns Nothing. An empty table still counts as
+    ''' Runs the report procedure with the filters in ParaFR. Returns False when it throws, after
+    ''' the error is shown to the user, or when it returns Nothing. An empty table still counts as
     ''' success.
     ''' </summary>
     Public Function RunSP() As Boolean
@@ -173,6 +173,7 @@ Public Class GA_rptInvStatusSM
                 bResult = True
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return bResult
     End Function
@@ -250,9 +251,9 @@ Public Class GA_rptInvStatusSM
         If e.Column Is Nothing Then Exit Sub
         If e.RowHandle < 0 Then Exit Sub
 
-        Select Case e.Column.Name
-            ' Highlighting applies only to the three difference columns, matched by column Name.
-            ' Renaming a column in the layout silently turns it off.
+        Select Case e.Column.FieldName
+            ' Highlighting applies only to the three difference columns, matched by field name.
+            ' Binding a column to another field in the layout silently turns it off.
             Case "QtyUMRM", "BaseAmtBefVatRM", "BaseAmtVatRM"
                 Dim dr = dgbGrid.GetDataRow(e.RowHandle)
                 ' A row stays uncoloured only when all three differences are exactly zero. Any
