@@ -3,11 +3,13 @@ Imports Welvotro.Libs
 Public Class GA_rptJournal
     Property ParaFR As New JS_ParaFR
     Private Property DataList As New DataTable
+    Private GridReport As Integer = 0
 
     Private Sub Grid()
-        ' Grid() rebuilds the bands only when the option differs from ParaFR.iReport. Load resets
+        ' Grid() rebuilds the bands only when the option differs from GridReport. Load resets
         ' it to 0, so the first call always builds.
-        If ParaFR.iReport = AP_Option21.Value Then Exit Sub
+        If GridReport = AP_Option21.Value Then Exit Sub
+        GridReport = AP_Option21.Value
         ParaFR.iReport = AP_Option21.Value
         dgcGrid.Dock = DockStyle.Fill
         ' GridID joins the menu ID with the option, so each option keeps its own saved layout. For
@@ -185,8 +187,8 @@ Public Class GA_rptJournal
     End Sub
 
     ''' <summary>
-    ''' Any exception, or a Nothing table, leaves the result False, and Print then stops without
-    ''' showing anything.
+    ''' Any exception, or a Nothing table, leaves the result False, and Print then stops. An
+    ''' exception also shows its message.
     ''' </summary>
     Function RunSP() As Boolean
         RunSP = False
@@ -207,7 +209,7 @@ Public Class GA_rptJournal
             End With
             If DataList IsNot Nothing Then RunSP = True
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
     Private Sub Me_Activated(sender As Object, e As EventArgs) Handles Me.Activated
@@ -232,8 +234,9 @@ Public Class GA_rptJournal
 
         AP_PeriodDate1.DataLoad()
 
-        ' Resetting iReport forces Grid() to build the bands on the first call.
+        ' Resetting GridReport forces Grid() to build the bands on the first call.
         ParaFR.iReport = 0
+        GridReport = 0
         Grid()
     End Sub
 
