@@ -10,23 +10,24 @@ Imports Welvotro.AP
 
 Public Class GA_rptLedger
     Private Property DataDetail As DataTable = New DataTable
+    Private _GridReport As Integer = 0
     Public Property ParaFR As JS_ParaFR = New JS_ParaFR
 
     '============
     '== Thiết kế lưới cố định
     '============
     Private Sub Grid()
-        ' ParaFR.iReport records the layout the bands were last built for; the grid is rebuilt
-        ' only when the layout option differs from it. Print also writes this value.
-        If ParaFR.iReport = AP_Option21.Value Then Exit Sub
-        ParaFR.iReport = AP_Option21.Value
+        ' _GridReport records the layout the bands were last built for; the grid is rebuilt
+        ' only when the layout option differs from it.
+        If _GridReport = AP_Option21.Value Then Exit Sub
+        _GridReport = AP_Option21.Value
         dgcGrid.Dock = DockStyle.Fill
 
         Dim _Band As New JS_BandedLayout
         With _Band
             ' Each layout option gets its own saved grid layout, keyed by menu ID plus the option
             ' digit.
-            .GridID = MenuAllow.MenuID & ParaFR.iReport.ToString
+            .GridID = MenuAllow.MenuID & _GridReport.ToString
             .BandedGrid = dgbGrid
             .Layout()
         End With
@@ -37,7 +38,7 @@ Public Class GA_rptLedger
             .OptionsBehavior.AutoPopulateColumns = IIf(.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
-        If ParaFR.iReport = 1 Then
+        If _GridReport = 1 Then
             Dim _B1 As New JS_HeaderBand
             With _B1
                 .Caption = "Tiền hạch toán"
@@ -203,10 +204,11 @@ Public Class GA_rptLedger
                 .SqlParaAdd("@OutputName", JS_OutputName)
                 DataDetail = .ReturnDataTable()
             End With
-            ' Any exception, or a Nothing result, leaves this False, and Print then stops without
-            ' showing anything.
+            ' Any exception, or a Nothing result, leaves this False, and Print then stops; an
+            ' exception's message is shown first.
             If Not DataDetail Is Nothing Then _Return = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
 
         End Try
         Return _Return
@@ -263,7 +265,7 @@ Public Class GA_rptLedger
         AP_PeriodDate1.DataLoad()
         ' Reset to 0 so the first Grid call builds the bands; the layout option starts at 1, so
         ' the guard in Grid does not skip.
-        ParaFR.iReport = 0
+        _GridReport = 0
 
         Grid()
         AddHandler JS_PrintBar1.ClickPrint, AddressOf ClickPrint
