@@ -155,7 +155,7 @@ Public Class GA_rptProjPL
             If DataList Is Nothing = False Then RunSP = True
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical, Me.Text)
         End Try
     End Function
 #End Region
