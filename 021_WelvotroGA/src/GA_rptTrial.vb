@@ -86,8 +86,8 @@ Public Class GA_rptTrial
 
         ' Reset before each run so a failed call leaves no rows from an earlier run.
         Me.DataDetail = New DataTable
-        ' RunSP returns False on any exception or a Nothing result and shows no error, so the
-        ' screen simply stops here.
+        ' RunSP returns False on any exception (after showing its message) or a Nothing result,
+        ' so the screen simply stops here.
         If RunSP() = False Then
             Exit Sub
         End If
@@ -148,6 +148,7 @@ Public Class GA_rptTrial
 
             If Not (Me.DataDetail Is Nothing) Then bResult = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
         Return bResult
