@@ -67,6 +67,7 @@ Public Module HK_Menu
             ' This blocks until the dialog closes, so the audit entry follows the close. Unknown
             ' codes show nothing and log nothing.
             .ShowDialog(JS_MainForm)
+            .Dispose()
         End With
         AP.Func.AP_AuditLog(allow.MenuID, "Run", "", "", "", 0D)
     End Sub
@@ -81,14 +82,19 @@ Public Module HK_Menu
             ' A form that fails to build or read is skipped silently and the scan goes on.
             Try
                 Dim frm = TryCast(Activator.CreateInstance(Type.GetType(typ.FullName)), JS_Form)
-                With frm.Lang
-                    .GetText(frm)
-                    ' A failed delete or save stops the whole scan, and this form is left
-                    ' unclosed.
-                    If Not .LangDel() Then Exit Sub
-                    If Not .LangSave() Then Exit Sub
-                End With
-                frm.Close()
+                Try
+                    With frm.Lang
+                        .GetText(frm)
+                        ' A failed delete or save stops the whole scan.
+                        If Not .LangDel() Then Exit Sub
+                        If Not .LangSave() Then Exit Sub
+                    End With
+                Finally
+                    If frm IsNot Nothing Then
+                        frm.Close()
+                        frm.Dispose()
+                    End If
+                End Try
             Catch ex As Exception
             End Try
         Next
