@@ -87,8 +87,11 @@ Public Class HK_frmBonusAdv
         JS_PrintBar1.Msg = "Đang thực hiện..."
         JS_WaitFormShow()
 
-        If Not AP_Branch1.DataSave() Then Exit Sub
-        If Not AP_Depart.DataSave() Then Exit Sub
+        If Not AP_Branch1.DataSave() OrElse Not AP_Depart.DataSave() Then
+            JS_PrintBar1.Msg = "Quá trình xử lý dữ liệu gặp lỗi."
+            JS_WaitFormClose()
+            Exit Sub
+        End If
 
         With ParaFR
             ' PeriodID1 comes from the payment period and PeriodID2 from the pay period.
