@@ -200,6 +200,7 @@ Public Class HK_frmCollect
                     iRow.EndEdit()
                     dgvList.SetFocusedValue(iRow("ValueID"))
                 End If
+                .Dispose()
             End With
         End If
     End Sub
@@ -330,6 +331,7 @@ Public Class HK_frmCollect
 
         Dim frmImp As New Libs.AP_ImportExcel With {.Excel = "HKX1.xlsx"}
         If frmImp.ShowDialog() = Windows.Forms.DialogResult.OK Then DataLoad(True)
+        frmImp.Dispose()
     End Sub
 #End Region
 
