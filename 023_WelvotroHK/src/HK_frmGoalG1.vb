@@ -479,7 +479,7 @@ Public Class HK_frmGoalG1 : Inherits Libs.JS_Form
     Private Sub JS_ActionBar1_ClickUndo(ByVal Sender As Object, ByVal e As System.EventArgs) Handles JS_ActionBar1.ClickUndo
         Select Case iStatus
             Case AP_Enum.StatusHeader.Add
-                iStatus = If(List.ListCount >= 1, AP_Enum.StatusHeader.View, AP_Enum.StatusHeader.None)
+                iStatus = If(List.ListCount > 1, AP_Enum.StatusHeader.View, AP_Enum.StatusHeader.None)
                 List.ListBind.RemoveAt(JS_ActionBar1.Position)
                 List.ListData.AcceptChanges()
 
