@@ -410,7 +410,7 @@ Public Class HK_frmGoalG2
         Select Case iStatus
             Case 2
                 ' iStatus is decided before the added row is removed.
-                If List.ListCount < 1 Then
+                If List.ListCount <= 1 Then
                     iStatus = 0
                 Else : iStatus = 1 : End If
                 List.ListBind.RemoveAt(JS_ActionBar1.Position)
