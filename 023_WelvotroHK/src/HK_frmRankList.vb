@@ -163,9 +163,9 @@ Public Class HK_frmRankList
         ' undoing an edit rejects pending changes across the whole table.
         Select Case iStatus
             Case 2
-                If List.ListCount < 1 Then iStatus = 0 Else iStatus = 1
                 List.ListBind.RemoveAt(JS_ActionBar1.Position)
                 List.ListData.AcceptChanges()
+                If List.ListCount < 1 Then iStatus = 0 Else iStatus = 1
             Case 3
                 iStatus = 1
                 List.ListData.RejectChanges()
