@@ -339,6 +339,7 @@ Public Class HK_frmResultG2
             Case "ValueR4"
                 Dim R As DataRow
                 R = dgvIndex.GetDataRow(dgvIndex.FocusedRowHandle)
+                If R Is Nothing Then Exit Sub
                 ' Rows whose ValueRule is "L" cannot be typed into. ValueR4 is filled from the
                 ' picker's ValueX in dgvIndex_ButtonEditClick.
                 e.Cancel = R("ValueRule").Equals("L")
