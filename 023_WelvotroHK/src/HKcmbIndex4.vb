@@ -70,7 +70,7 @@ Public Class HKcmbIndex4
     End Sub
 
     Private Sub ShowFind()
-        Dim f As New AP.AP_frmPrintList
+        Using f As New AP.AP_frmPrintList
         With f
             .Listed.IsMultiSelect = False
             .Listed.ListID = MenuID
@@ -83,6 +83,7 @@ Public Class HKcmbIndex4
                 If ComboX Is Nothing Then Combo.Text = .EntryID Else ComboX.EditValue = .EntryID
             End If
         End With
+        End Using
     End Sub
 
     Private Sub ShowAdd()
@@ -94,7 +95,7 @@ Public Class HKcmbIndex4
             .AllowLoad()
             ' Users without run rights on this menu get no dialog.
             If Not .IsRun Then Exit Sub
-            Dim f As New HK_frmIndex4
+            Using f As New HK_frmIndex4
             With f
                 .MenuAllow = MenuAllow
                 If .ShowDialog = DialogResult.OK Then
@@ -104,6 +105,7 @@ Public Class HKcmbIndex4
                     If ComboX Is Nothing Then Combo.Text = .MenuAllow.EntryID Else ComboX.EditValue = .MenuAllow.EntryID
                 End If
             End With
+            End Using
         End With
 
     End Sub
