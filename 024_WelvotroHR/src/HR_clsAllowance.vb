@@ -264,9 +264,9 @@ Public Class HR_clsAllowance
             .SqlParaClear()
             .SqlParaAdd("@OutputName", JS_Common.JS_OutputName)
             .SqlParaAdd("@CreatorID", JS_Common.JS_LoginID)
-            ' ListBind is not repointed here, so bound screens keep the earlier table until
-            ' ListLoad runs.
+            ' ListData is reassigned, so ListBind is pointed at the new table as in ListLoad.
             ListData = .ReturnDataTable
+            ListBind.DataSource = ListData
         End With
 
     End Sub
