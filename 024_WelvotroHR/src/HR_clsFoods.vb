@@ -56,8 +56,9 @@ Public Class HR_clsFoods
     End Function
     Public Function ListCopy() As DataRow
         Dim row = JS_CopyRow(ListData, ListBind.Position)
-        ' Only RowID is cleared; ListSave sends MRowID, not RowID.
+        ' RowID and MRowID are cleared so ListSave creates a new record.
         row.Item("RowID") = ""
+        row.Item("MRowID") = ""
         ListBind.MoveLast()
         ListRead()
         Return row
