@@ -36,9 +36,9 @@ Public Class HR_cmbEmpList
         If ComboX Is Nothing Then
             With Combo
                 .ComboID = "EmpID"
-                ' On this path the picker always uses "HRE", and that value is written back to
-                ' MenuID. Later loads then send "HRE" whatever the caller set.
-                .MenuID = "HRE"
+                ' On this path the picker uses the caller-set MenuID, and that value is written
+                ' back to MenuID. Later loads then send the same value.
+                .MenuID = MenuID
                 .DataSource = dtb
                 MenuID = .MenuID
             End With
@@ -52,7 +52,7 @@ Public Class HR_cmbEmpList
         Else
             With ComboX
                 .ComboID = "EmpID"
-                ' Only on this path does a caller-set MenuID reach the picker.
+                ' On this path too, a caller-set MenuID reaches the picker.
                 .MenuID = MenuID
                 .DataSource = dtb
             End With
