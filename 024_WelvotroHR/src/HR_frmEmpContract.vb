@@ -139,7 +139,6 @@ Public Class HR_frmEmpContract
             .UserID = JS_LoginID
             .BranchID = JS_BranchID
             .AllowGet()
-            .IsEdit = True
         End With
         Dim frm As New CL_frmSigner
         With frm
