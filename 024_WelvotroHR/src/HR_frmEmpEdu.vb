@@ -100,15 +100,15 @@ Public Class HR_frmEmpEdu
     Private Sub JS_ActionBar1_ClickUndo(Sender As Object, e As EventArgs) Handles JS_ActionBar1.ClickUndo
         Select Case iStatus
             Case Libs.InStatus.Add
+                ' The row added or copied is at Position; the row selected before it is then
+                ' restored from PositionOld.
+                List.ListBind.RemoveAt(JS_ActionBar1.Position)
+                List.ListData.AcceptChanges()
                 If List.ListCount < 1 Then
                     iStatus = Libs.InStatus.None
                 Else
                     iStatus = Libs.InStatus.Current
                 End If
-                ' The row added or copied is at Position; the row selected before it is then
-                ' restored from PositionOld.
-                List.ListBind.RemoveAt(JS_ActionBar1.Position)
-                List.ListData.AcceptChanges()
             Case Libs.InStatus.Edit
                 iStatus = Libs.InStatus.Current
                 ' Edited values return to their last accepted state.
