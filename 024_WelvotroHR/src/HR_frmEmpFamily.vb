@@ -171,9 +171,9 @@ Public Class HR_frmEmpFamily
             Case 2
                 ' A new row has never been saved, so it is removed outright. An edit is rolled
                 ' back instead.
-                If List.ListCount < 1 Then iStatus = 0 Else iStatus = 1
                 List.ListBind.RemoveAt(JS_ActionBar1.Position)
                 List.ListData.AcceptChanges()
+                If List.ListCount < 1 Then iStatus = 0 Else iStatus = 1
             Case 3
                 iStatus = 1
                 List.ListData.RejectChanges()
