@@ -128,9 +128,9 @@ Public Class HR_frmEmpHealth
             Case 2
                 ' In this form, iStatus is 0 when there are no cards, 1 when browsing, 2 when
                 ' adding and 3 when editing.
-                iStatus = IIf(List.ListCount >= 1, 1, 0)
                 List.ListBind.RemoveAt(JS_ActionBar1.Position)
                 List.ListData.AcceptChanges()
+                iStatus = IIf(List.ListCount >= 1, 1, 0)
 
             Case 3
                 iStatus = 1
