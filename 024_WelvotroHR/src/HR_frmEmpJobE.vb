@@ -172,8 +172,8 @@ Public Class HR_frmEmpJobE
                 ' Old errors are cleared first, so a row fixed since the last check no longer
                 ' blocks the save.
                 .Rows(n).ClearErrors()
-                If .Rows(n)("DepartID").Equals("") Then .Rows(n).SetColumnError("DepartID", "Ô (cell) này bắt buộc nhập.")
-                If .Rows(n)("JobTitleID").Equals("") Then .Rows(n).SetColumnError("JobTitleID", "Ô (cell) này bắt buộc nhập.")
+                If .Rows(n)("DepartID") Is DBNull.Value OrElse .Rows(n)("DepartID").Equals("") Then .Rows(n).SetColumnError("DepartID", "Ô (cell) này bắt buộc nhập.")
+                If .Rows(n)("JobTitleID") Is DBNull.Value OrElse .Rows(n)("JobTitleID").Equals("") Then .Rows(n).SetColumnError("JobTitleID", "Ô (cell) này bắt buộc nhập.")
                 ' RowError flags the whole row in the grid. The table's HasErrors below then sees
                 ' any row with a column error.
                 If .Rows(n).HasErrors Then .Rows(n).RowError = "Dòng này có Ô (Cell) bị báo lỗi"
