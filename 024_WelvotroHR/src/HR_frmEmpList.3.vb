@@ -165,9 +165,11 @@ Partial Public Class HR_frmEmpList
 			.Multiselect=False
 			If .ShowDialog()=DialogResult.OK Then
 				If Not .FileName.Equals("") Then
-					If List.AvatarSave(Image.FromFile(.FileName),False) Then
-						picAvatar.Image=Image.FromFile(.FileName)
-					End If
+					Using img As Image=Image.FromFile(.FileName)
+						If List.AvatarSave(img,False) Then
+							picAvatar.Image=New Bitmap(img)
+						End If
+					End Using
 				End If
 			End If
 		End With
@@ -465,7 +467,7 @@ Partial Public Class HR_frmEmpList
 		End If
 	End Sub
 	Private Sub btnImp_Click(sender As Object, e As EventArgs) Handles btnImp.Click
-		flpTools.Options.CloseOnOuterClick=False
+		flpImp.Options.CloseOnOuterClick=False
 		With New AP_ImportExcel
 			.Excel="HRE.xlsx"
 			If .ShowDialog()=DialogResult.OK Then
@@ -478,8 +480,8 @@ Partial Public Class HR_frmEmpList
 				JS_WaitFormClose()
 			End If
 		End With
-		flpTools.HidePopup()
-		flpTools.Options.CloseOnOuterClick=True
+		flpImp.HidePopup()
+		flpImp.Options.CloseOnOuterClick=True
 	End Sub
 	Private Sub btnUpd_Click(sender As Object, e As EventArgs) Handles btnUpd.Click
 		flpTools.Options.CloseOnOuterClick=False
