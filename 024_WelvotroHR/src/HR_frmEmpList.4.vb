@@ -25,6 +25,7 @@ Partial Public Class HR_frmEmpList
             DetailLoad()
             JS_WaitFormClose()
         End If
+        Form.Dispose()
         Form = Nothing
         flpTools.HidePopup()
         flpTools.Options.CloseOnOuterClick = True
@@ -42,6 +43,7 @@ Partial Public Class HR_frmEmpList
             DetailLoad()
             JS_WaitFormClose()
         End If
+        Form.Dispose()
         Form = Nothing
         flpTools.HidePopup()
         flpTools.Options.CloseOnOuterClick = True
@@ -58,6 +60,7 @@ Partial Public Class HR_frmEmpList
             DetailLoad()
             JS_WaitFormClose()
         End If
+        Form.Dispose()
         Form = Nothing
         flpTools.HidePopup()
         flpTools.Options.CloseOnOuterClick = True
@@ -75,6 +78,7 @@ Partial Public Class HR_frmEmpList
             DetailLoad()
             JS_WaitFormClose()
         End If
+        Form.Dispose()
         Form = Nothing
         flpTools.HidePopup()
         flpTools.Options.CloseOnOuterClick = True
