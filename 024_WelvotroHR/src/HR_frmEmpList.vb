@@ -183,12 +183,19 @@ Partial Public Class HR_frmEmpList
         ' A missing photo gives Nothing and clears the picture rather than keeping the previous
         ' employee's image.
         Dim stream As IO.Stream = List.AvatarGet()
+        Dim oldImage As Image = picAvatar.Image
         If stream Is Nothing Then
             picAvatar.Image = Nothing
         Else
-            ' Image.FromStream needs its stream to stay open for as long as the image is in use.
-            picAvatar.Image = Image.FromStream(stream)
+            ' Image.FromStream needs its stream to stay open for as long as the image is in use,
+            ' so a copy is shown and the stream is closed.
+            Using stream
+                Using img As Image = Image.FromStream(stream)
+                    picAvatar.Image = New Bitmap(img)
+                End Using
+            End Using
         End If
+        If oldImage IsNot Nothing Then oldImage.Dispose()
     End Sub
 
     Private Sub DetailLoad()
