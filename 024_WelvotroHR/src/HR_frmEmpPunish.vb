@@ -119,7 +119,7 @@ Public Class HR_frmEmpPunish
             ' Status 2 is add or copy: the new row is removed. Status 3 is edit: changes are
             ' rejected.
             Case 2
-                If List.ListCount < 1 Then
+                If List.ListCount < 2 Then
                     iStatus = 0
                 Else
                     iStatus = 1
