@@ -156,6 +156,7 @@ Public Class HR_rptEmpAcciInsur
                 bRunSP = True
             End If
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, Me.Text)
         End Try
         Return bRunSP
     End Function
