@@ -1,3 +1,4 @@
+Imports System.Windows.Forms
 Imports DevExpress.XtraGrid
 Imports DevExpress.XtraGrid.Views
 Imports DevExpress.XtraGrid.Views.Grid
@@ -106,7 +107,7 @@ Public Class HR_rptEmpAddr
         End With
 
         ' _ParaFR is the backing field of the ParaFR property, so this passes the object just
-        ' filled above. If the procedure fails, nothing is shown.
+        ' filled above. If the procedure fails, no report, grid or pivot is shown.
         If RunSP(_ParaFR) = False Then Return
         Select Case _iReturn
             Case 2
@@ -155,6 +156,7 @@ Public Class HR_rptEmpAddr
             ' shows nothing.
             If DataList IsNot Nothing Then Rtn = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
         Return Rtn
