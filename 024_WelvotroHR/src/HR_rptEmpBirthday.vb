@@ -171,7 +171,7 @@ Public Class HR_rptEmpBirthday
             ' The result is True only when a table came back; any exception leaves it False.
             If DataList Is Nothing = False Then RunSP = True
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical, Me.Text)
         End Try
     End Function
 #End Region
