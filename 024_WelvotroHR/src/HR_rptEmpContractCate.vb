@@ -147,9 +147,10 @@ Public Class HR_rptEmpContractCate
                 DataList = .ReturnDataTable
             End With
             ' An exception, or no table returned, leaves the result False, so Print stops without
-            ' showing anything.
+            ' showing a report.
             If Not (DataList Is Nothing) Then RunSP = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 End Class
