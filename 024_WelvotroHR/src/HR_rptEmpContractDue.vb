@@ -158,9 +158,10 @@ Public Class HR_rptEmpContractDue
                 DataList = .ReturnDataTable
             End With
             ' RunSP returns False on any exception or a Nothing table, and Print then stops
-            ' without showing anything.
+            ' without showing the output; an exception message is shown to the user.
             If DataList IsNot Nothing Then RunSP = True
         Catch ex As Exception
+            System.Windows.Forms.MessageBox.Show(ex.Message, Me.Text, System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
         End Try
     End Function
 
