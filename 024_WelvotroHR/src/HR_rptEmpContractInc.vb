@@ -134,6 +134,7 @@ Public Class HR_rptEmpContractInc
             ' Returns True only when a table came back; an exception leaves the result False.
             If DataList IsNot Nothing Then RunSP = True
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, Me.Text)
         End Try
     End Function
 End Class
