@@ -149,10 +149,11 @@ Public Class HR_rptEmpCount
                 .SqlParaAdd("@OutputName", JS_OutputName)
                 DataList = .ReturnDataTable()
             End With
-            ' Any exception leaves the result False, and Print then stops without showing
-            ' anything.
+            ' Any exception leaves the result False, and Print then stops after the error
+            ' message is shown.
             If DataList IsNot Nothing Then RunSP = True
         Catch ex As Exception
+            System.Windows.Forms.MessageBox.Show(ex.Message, Me.Text, System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
         End Try
     End Function
 End Class
