@@ -131,7 +131,7 @@ Public Class HR_rptEmpFamily
 
     Private Function RunSP(ByVal _FR As JS_ParaFR) As Boolean
         ' Stays False on any exception or a Nothing table, so Print stops without showing
-        ' anything.
+        ' any output.
         RunSP = False
 
         Try
@@ -158,6 +158,7 @@ Public Class HR_rptEmpFamily
                 Return True
             End If
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, Me.Text)
         End Try
     End Function
 End Class
