@@ -87,7 +87,7 @@ Public Class HR_rptEmpPause
             .iReturn = _iReturn
             .OptionText = AP_Branch1.TextSelected & AP_DepartmentList.TextSelected & AP_JobtitleList.TextSelected
         End With
-        ' When RunSP fails nothing is shown and the user gets no message.
+        ' When RunSP fails nothing is shown; an exception's message is displayed by RunSP.
         If Not RunSP(ParaFR) Then Exit Sub
 
         Select Case _iReturn
@@ -114,7 +114,7 @@ Public Class HR_rptEmpPause
     End Sub
 
     ''' <summary>
-    ''' Returns True only when a table comes back; any exception is swallowed and gives False.
+    ''' Returns True only when a table comes back; any exception is shown to the user and gives False.
     ''' </summary>
     Private Function RunSP(ByVal _FR As JS_ParaFR) As Boolean
         Dim _Run As Boolean
@@ -138,6 +138,7 @@ Public Class HR_rptEmpPause
             End With
             If DataList IsNot Nothing Then _Run = True
         Catch ex As Exception
+            System.Windows.Forms.MessageBox.Show(ex.Message, Me.Text, System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
 
         End Try
 
