@@ -106,7 +106,8 @@ Public Class HR_rptEmpQuited
             .OptionText = _
             AP_Branch1.TextSelected + _
             AP_DepartmentList.TextSelected + _
-            AP_JobtitleList.TextSelected
+            AP_JobtitleList.TextSelected + _
+            AP_QuitListed1.TextSelected
         End With
         If RunSP(_ParaFR) = False Then Exit Sub
 
@@ -159,6 +160,7 @@ Public Class HR_rptEmpQuited
             ' Returns True only when a table came back; an exception leaves it False.
             If DataList IsNot Nothing Then Ret = True
         Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
         Return Ret
     End Function
