@@ -122,7 +122,7 @@ Public Class HR_rptEmpSalaryDue
     End Sub
     Private Function RunSP(_FR As JS_ParaFR) As Boolean
         Dim _bReturn As Boolean = False
-        ' Any exception leaves the result False and shows no message.
+        ' Any exception leaves the result False and shows its message.
         Try
             With JS_SVR
                 .SqlCmdType = CommandType.StoredProcedure
@@ -143,6 +143,7 @@ Public Class HR_rptEmpSalaryDue
             End With
             If DataList Is Nothing = False Then _bReturn = True
         Catch ex As Exception
+            XtraMessageBox.Show(ex.Message)
         End Try
         Return _bReturn
     End Function
