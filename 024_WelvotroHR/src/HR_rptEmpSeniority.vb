@@ -105,7 +105,7 @@ Public Class HR_rptEmpSeniority
             .iReturn = _iReturn
             .OptionText = AP_Branch1.TextSelected + AP_DepartmentList.TextSelected + AP_JobtitleList.TextSelected
         End With
-        ' RunSP is False when the procedure throws or returns no table, and nothing is shown then.
+        ' RunSP is False when the procedure throws or returns no table, and no result is shown then.
         If RunSP(ParaFR) = False Then Exit Sub
 
         Select Case _iReturn
@@ -151,10 +151,10 @@ Public Class HR_rptEmpSeniority
                 .SqlParaAdd("@OutputName", JS_OutputName)
                 DataList = .ReturnDataTable
             End With
-            ' Any exception is swallowed, leaving RunSP False.
+            ' Any exception is shown to the user, leaving RunSP False.
             If DataList Is Nothing = False Then RunSP = True
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 
