@@ -159,6 +159,7 @@ Public Class HR_rptEmpTrialDue
             If DataList IsNot Nothing Then RunSP = True
 
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, Me.Text)
         End Try
     End Function
 
