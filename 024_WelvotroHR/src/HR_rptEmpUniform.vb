@@ -150,6 +150,7 @@ Public Class HR_rptEmpUniform
             ' True.
             If DataList IsNot Nothing Then RunSP = True
         Catch ex As Exception
+            System.Windows.Forms.MessageBox.Show(ex.Message, Me.Text, System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
         End Try
     End Function
 
