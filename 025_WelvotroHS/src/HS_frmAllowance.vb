@@ -36,7 +36,7 @@ Public Class HS_frmAllowance
             ' Single quotes are doubled so the value cannot break out of the SQL string literal.
             .Except = "(H.MenuID='" & Replace(MenuAllow.MenuID, "'", "''") & "')"
             If JS_IsAdmin = False Then
-                .Except = "(NOT ((A.iSPC>1) AND (H.CreatorID<>'" & Replace(JS_LoginID, "'", "''") & "')))"
+                .Except = .Except & " AND (NOT ((A.iSPC>1) AND (H.CreatorID<>'" & Replace(JS_LoginID, "'", "''") & "')))"
             End If
             .IsLockNoneFind = False
             .FindLoad("HSA")
@@ -512,7 +512,11 @@ EndFunc:
         With List
             ' The gift calculation runs only after the details are saved under a new SessionID.
             .SessionID = JS_NewID()
-            If .DetailSave() = False Then Exit Sub
+            If .DetailSave() = False Then
+                flpTools.HidePopup()
+                flpTools.Options.CloseOnOuterClick = True
+                Exit Sub
+            End If
             JS_WaitFormShow()
             List.GiftCalc()
             dgcGift.DataSource = List.GiftData
