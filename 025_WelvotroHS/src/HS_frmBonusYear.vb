@@ -341,7 +341,7 @@ Public Class HS_frmBonusYear
             ' Undoing an add drops the unsaved new row. Undoing an edit restores the row's
             ' original values.
             Case 2
-                If List.ListCount >= 1 Then
+                If List.ListCount > 1 Then
                     iStatus = 1
                 Else
                     iStatus = 0
