@@ -343,13 +343,13 @@ Public Class HS_frmPayment
     Private Sub JS_ActionBar1_ClickUndo(ByVal Sender As Object, ByVal e As System.EventArgs) Handles JS_ActionBar1.ClickUndo
         Select Case iStatus
             Case 2
+                List.ListBind.RemoveAt(JS_ActionBar1.Position)
+                List.ListData.AcceptChanges()
                 If List.ListCount < 1 Then
                     iStatus = 0
                 Else
                     iStatus = 1
                 End If
-                List.ListBind.RemoveAt(JS_ActionBar1.Position)
-                List.ListData.AcceptChanges()
             Case 3
                 iStatus = 1
                 List.ListData.RejectChanges()
@@ -444,6 +444,7 @@ Public Class HS_frmPayment
         flpTools.Options.CloseOnOuterClick = True
     End Sub
     Private Sub btnSet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSet.Click
+        If BefSave(1) = False Then Exit Sub
 
         ' The current rows are saved under a new session before Detail_Set computes the amounts.
         ' If that save fails, nothing is computed.
