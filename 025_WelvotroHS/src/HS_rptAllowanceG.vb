@@ -155,6 +155,7 @@ Public Class HS_rptAllowanceG
             End With
             If Not DataList Is Nothing Then RunSP = True
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, Me.Text)
         End Try
     End Function
 End Class
