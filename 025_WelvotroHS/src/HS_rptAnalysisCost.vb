@@ -165,6 +165,7 @@ Public Class HS_rptAnalysisCost
             ' An empty table still counts as success.
             If DataDetail IsNot Nothing Then bRunSP = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return bRunSP
     End Function
