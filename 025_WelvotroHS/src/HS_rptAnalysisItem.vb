@@ -175,8 +175,8 @@ Public Class HS_rptAnalysisItem
     End Sub
 
     ''' <summary>
-    ''' Returns True only when the stored procedure hands back a table; any exception is caught here
-    ''' and also ends in False, so the caller stops without a message.
+    ''' Returns True only when the stored procedure hands back a table; any exception is caught here,
+    ''' shown to the user, and also ends in False, so the caller stops.
     ''' </summary>
     Public Function RunSP() As Boolean
         Dim _bRes As Boolean = False
@@ -203,6 +203,7 @@ Public Class HS_rptAnalysisItem
             If DataDetail IsNot Nothing Then _bRes = True
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return _bRes
     End Function
