@@ -185,7 +185,7 @@ Public Class HS_rptAnalysisSala
     End Sub
 
     ''' <summary>
-    ''' Any exception is swallowed and yields False, so the caller stops with no message. True only
+    ''' Any exception is shown to the user and yields False, so the caller stops. True only
     ''' means a table came back, which may still be empty.
     ''' </summary>
     Public Function RunSP() As Boolean
@@ -213,7 +213,7 @@ Public Class HS_rptAnalysisSala
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
         Return r
