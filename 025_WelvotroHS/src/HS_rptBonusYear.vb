@@ -120,8 +120,7 @@ Public Class HS_rptBonusYear
         End Select
     End Sub
     ''' <summary>
-    ''' True only when a table comes back. Any exception is swallowed and gives False with no
-    ''' message.
+    ''' True only when a table comes back. Any exception shows its message and gives False.
     ''' </summary>
     Private Function RunSP() As Boolean
         RunSP = False
@@ -142,6 +141,7 @@ Public Class HS_rptBonusYear
             End With
             If DataList IsNot Nothing Then RunSP = True
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, Text)
             Return False
         End Try
 
