@@ -131,9 +131,10 @@ Public Class HS_rptLoan
             End With
 
             ' Any returned table counts as success, even an empty one. An exception leaves False,
-            ' and Print stops without showing anything.
+            ' and Print stops without showing the report.
             If DataDetail IsNot Nothing Then bRes = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
         Return bRes
