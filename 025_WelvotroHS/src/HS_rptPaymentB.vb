@@ -108,7 +108,7 @@ Public Class HS_rptPaymentB
     End Sub
 
     ''' <summary>
-    ''' Any exception is caught and returned only as False.
+    ''' Any exception is caught, shown to the user and returned as False.
     ''' </summary>
     Public Function RunSP() As Boolean
         Dim res As Boolean = False
@@ -132,6 +132,7 @@ Public Class HS_rptPaymentB
             End With
             If DataDetail IsNot Nothing Then res = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return res
     End Function
