@@ -133,10 +133,10 @@ Public Class HS_rptPaymentC
                 .SqlParaAdd("@OutputName", JS_OutputName)
                 DataDetail = .ReturnDataTable()
             End With
-            ' Any exception is swallowed and yields False, so Print exits and shows nothing, with
-            ' no message.
+            ' Any exception shows its message and yields False, so Print exits and shows no data.
             If Not DataDetail Is Nothing Then _Boolean = True 'Dữ liệu lưu vào bảng detail
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return _Boolean
     End Function
