@@ -153,7 +153,7 @@ Public Class HS_rptSalaryBoth
     End Sub
 
     ''' <summary>
-    ''' Fills DataDetail from the procedure. Any exception is swallowed and reported only as False.
+    ''' Fills DataDetail from the procedure. Any exception is shown to the user and reported as False.
     ''' </summary>
     Public Function RunSP() As Boolean
         RunSP = False
@@ -179,6 +179,7 @@ Public Class HS_rptSalaryBoth
             ' An empty but non-null table still counts as success.
             If Not DataDetail Is Nothing Then RunSP = True
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, Me.Text)
         End Try
     End Function
 
