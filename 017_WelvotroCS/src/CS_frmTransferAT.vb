@@ -152,7 +152,7 @@ Public Class CS_frmTransferAT
     End Sub
 
     Private Sub RunWorkerEnd(sender As Object, e As RunWorkerCompletedEventArgs)
-        If ListData.HasErrors = True Then
+        If e.Error IsNot Nothing OrElse ListData.HasErrors = True Then
             JS_PrintBar1.Msg = "Dữ liệu chuyển đã gặp lỗi."
         Else
             JS_PrintBar1.Msg = "Dữ liệu đã chuyển thành công."

@@ -136,8 +136,8 @@ Public Class CS_frmTransferHR : Inherits Welvotro.Libs.JS_Form
         CallRun()
     End Sub
     Private Sub RunWorkerEnd(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
-        ' True if any row was given a RowError during the run.
-        If ListData.HasErrors = True Then
+        ' True if the run failed or any row was given a RowError during the run.
+        If e.Error IsNot Nothing OrElse ListData.HasErrors = True Then
             JS_PrintBar1.Msg = "Dữ liệu chuyển đã gặp lỗi."
         Else
             JS_PrintBar1.Msg = "Dữ liệu đã chuyển thành công."

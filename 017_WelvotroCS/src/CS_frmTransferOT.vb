@@ -111,8 +111,8 @@ Public Class CS_frmTransferOT
         CallRun()
     End Sub
     Private Sub RunWorkerEnd(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs)
-        ' HasErrors is true when ListRun set RowError on at least one row.
-        If ListData.HasErrors Then
+        ' True if the run failed or ListRun set RowError on at least one row.
+        If e.Error IsNot Nothing OrElse ListData.HasErrors Then
             JS_PrintBar1.Msg = "Dữ liệu chuyển đã gặp lỗi."
         Else
             JS_PrintBar1.Msg = "Dữ liệu đã chuyển thành công."
