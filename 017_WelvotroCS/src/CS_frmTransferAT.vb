@@ -89,6 +89,7 @@ Public Class CS_frmTransferAT
             Dim r As DataRow = dgvList.GetDataRow(dgvList.GetSelectedRows()(i))
             If ListExec(CStr(r("TransID")), CStr(r("MRowID"))) = True Then
                 r("ResultText") = "Chuyển thành công."
+                r("IsError") = 0
             Else
                 ' Setting RowError makes ListData.HasErrors true, which picks the summary message
                 ' in RunWorkerEnd.

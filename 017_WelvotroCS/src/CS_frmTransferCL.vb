@@ -73,6 +73,7 @@ Public Class CS_frmTransferCL
             Dim dr As DataRow = dgvList.GetDataRow(dgvList.GetSelectedRows(idx))
             If ListExec(dr("MenuID")) Then
                 dr("ResultText") = "Chuyển thành công."
+                dr("IsError") = 0
             Else
                 dr("ResultText") = "Chuyển gặp lỗi"
                 dr("IsError") = 1

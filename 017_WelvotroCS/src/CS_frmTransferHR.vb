@@ -84,6 +84,7 @@ Public Class CS_frmTransferHR : Inherits Welvotro.Libs.JS_Form
             With dgvList.GetDataRow(dgvList.GetSelectedRows(i))
                 If ListExec(.Item("EmpRowID")) = True Then
                     .Item("ResultText") = "Chuyển thành công."
+                    .Item("IsError") = 0
                 Else
                     ' Setting RowError is what makes ListData.HasErrors true for the summary
                     ' message, and IsError is what turns the row red.

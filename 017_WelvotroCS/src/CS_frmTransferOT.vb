@@ -69,6 +69,7 @@ Public Class CS_frmTransferOT
             IsExec = ListExec(iRow("TransID"), iRow("MRowID"))
             If IsExec Then
                 iRow("ResultText") = "Chuyển thành công."
+                iRow("IsError") = 0
             Else
                 iRow.RowError = "Chuyển gặp lỗi"
                 iRow("ResultText") = iRow.RowError
