@@ -272,6 +272,22 @@ Public Class CSTests
         flow.Close()
     End Sub
 
+    ' The catalog transfer's run pressed again while it runs is let go; the first run ends as usual.
+    <Fact>
+    Public Sub CatalogTransferPressedAgainWhileRunningRunsOnce()
+        DataSet()
+        Dim flow = Session.Open("CSDG")
+        Session.Enter(flow, "cmbDataID", "TCS")
+        Session.Press(flow, "btnERP1")
+        OnDialog(Of Welvotro.CS.CS_frmTransferCL)(Sub(f)
+                                                      ' The first press's click alone (Session.Press would also let the run go by), so the second meets it busy.
+                                                      GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Session.Find(Of Button)(f, "btnPrint"), {EventArgs.Empty})
+                                                      Assert.Equal("Đã thực hiện xong.", Run(f, "btnPrint"))
+                                                  End Sub, Sub() Session.Press(flow, "btnERP2"))
+        Session.Press(flow, "btnERP9")
+        flow.Close()
+    End Sub
+
     ' The HRM side: an employee moved with his job rows, then the period's pay sheet; the same period's sheet is refused a second time.
     <Fact>
     Public Sub TransferFlowMovesEmployeesAndThePeriodsPayOnce()
