@@ -131,7 +131,7 @@ Public Class EM_frmProdLine : Inherits JS_Form
     Private Sub JS_ActionBar1_ClickUndo(Sender As Object, e As EventArgs) Handles JS_ActionBar1.ClickUndo
         Select Case iStatus
             Case 2
-                If List.ListCount < 1 Then iStatus = 0 Else iStatus = 1
+                If List.ListCount <= 1 Then iStatus = 0 Else iStatus = 1
 
                 ' Undoing an add drops the new row at the current position, not at PositionOld.
                 List.ListBind.RemoveAt(JS_ActionBar1.Position)
