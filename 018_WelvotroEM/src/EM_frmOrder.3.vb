@@ -473,8 +473,9 @@ Partial Public Class EM_frmOrder : Inherits JS_Form
         ' through the list during an edit does not reload the form.
         If Me.iStatus > 1 Then Exit Sub
         If Not tabList.SelectedTabPage Is pageDoc Then Exit Sub
-        ' The auto-ID button is enabled only in state 1.
-        btnAutoID.Enabled = Me.iStatus = 1
+        ' The auto-ID button is enabled only in state 1, for a branch whose IsEdit is set.
+        cmbBranchID.DataBindings("Text").ReadValue()
+        btnAutoID.Enabled = Me.iStatus = 1 AndAlso CBool(cmbBranchID.GetColumnValue("IsEdit", 0))
         DetailLoad()
     End Sub
     Private Sub tabList_SelectedPageChanged(sender As Object, e As DevExpress.XtraTab.TabPageChangedEventArgs) Handles tabList.SelectedPageChanged
