@@ -325,7 +325,7 @@ L0:
                             ' The work date starts equal to the planned date.
                             .Item("WorkDate") = R.Item("PlanDate")
                         End With
-                        dgvMac.SetRowCellValue(List.MacData.Rows.Count - 1, "MachineID", R.Item("MachineID"))
+                        dgvMac.SetRowCellValue(List.MacData.DefaultView.Count - 1, "MachineID", R.Item("MachineID"))
                     End If
                 Next
                 txtMemo1.Focus()
@@ -344,9 +344,9 @@ L0:
             If .ShowDialog() = DialogResult.OK Then
                 For n = 0 To .SelectedList.Count - 1
                     List.ItemNewRow()
-                    ' The row handle Rows.Count - 1 points at the row just added only while the
-                    ' grid is unsorted and unfiltered.
-                    dgvItem.SetRowCellValue(List.ItemData.Rows.Count - 1, "ItemID", .SelectedList.Item(n))
+                    ' The row handle DefaultView.Count - 1 (deleted rows left out) points at the row
+                    ' just added only while the grid is unsorted and unfiltered.
+                    dgvItem.SetRowCellValue(List.ItemData.DefaultView.Count - 1, "ItemID", .SelectedList.Item(n))
                 Next
                 JS_DelRow(List.ItemData, "ItemID", "", 4)
             End If
@@ -371,7 +371,7 @@ L0:
                 For Each R In Table.Rows
                     List.MacNew()
                     ' The list returns the machine ID in its PrintID column.
-                    dgvMac.SetRowCellValue(List.MacData.Rows.Count - 1, "MachineID", R("PrintID"))
+                    dgvMac.SetRowCellValue(List.MacData.DefaultView.Count - 1, "MachineID", R("PrintID"))
                 Next
                 JS_DelRow(List.MacData, "MachineID", "", 4)
             End If
