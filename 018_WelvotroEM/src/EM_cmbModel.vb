@@ -99,6 +99,7 @@ Public Class EM_cmbModel
                 End If
             End If
         End With
+        Frm.Dispose()
 
     End Sub
 
@@ -126,6 +127,7 @@ Public Class EM_cmbModel
                     End If
                 End If
             End With
+            Frm.Dispose()
         End With
 
     End Sub

@@ -95,6 +95,7 @@ Public Class EM_cmbService
                 End If
             End If
         End With
+        Frm.Dispose()
 
     End Sub
 
@@ -124,6 +125,7 @@ Public Class EM_cmbService
                     End If
                 End If
             End With
+            Frm.Dispose()
         End With
 
     End Sub

@@ -104,6 +104,7 @@ Public Class EM_frmCategory
                 txtMacCateID.Text = .ID2
             End If
         End With
+        objID.Dispose()
     End Sub
 
 #End Region

@@ -196,6 +196,7 @@ Public Class EM_frmMachine
             ' The replacement ID is held to the same maximum length as the machine ID field.
             .MaxLen = txtMachineID.Properties.MaxLength
             If .ShowDialog = Windows.Forms.DialogResult.OK Then txtMachineID.Text = .ID2
+            .Dispose()
         End With
     End Sub
 #End Region

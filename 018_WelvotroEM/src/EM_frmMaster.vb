@@ -586,6 +586,7 @@ Done:
                 .IsAuto = List.Trans.IsAuto
                 If .ShowDialog() = System.Windows.Forms.DialogResult.OK Then txtMasterID.Text = .EntryID2
             End With
+            ReID.Dispose()
         Else
             If Not BefSave(1) Then Exit Sub
             SetAutoID(True)

@@ -128,6 +128,7 @@ Public Class EM_frmModel
                 txtModelID.Text = .ID2
             End If
         End With
+        frmReID.Dispose()
     End Sub
 
 #Region "ActionBar1"

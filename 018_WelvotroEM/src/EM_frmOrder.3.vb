@@ -122,6 +122,7 @@ Partial Public Class EM_frmOrder : Inherits JS_Form
                     drM("StructureID") = drSlk.Item("ChildID")
                     drM("ModelID") = slkModelID.Text
                 End If
+                frm.Dispose()
         End Select
     End Sub
     ''' <summary>
@@ -283,6 +284,7 @@ Partial Public Class EM_frmOrder : Inherits JS_Form
                 dgvItem.SetFocusedValue(drSlk.Item("ChildText1"))
 
             End If
+            frm.Dispose()
         End If
     End Sub
     Private Sub dgvItem_CopyDowned(row1 As DataRow, row2 As DataRow) Handles dgvItem.CopyDowned

@@ -42,6 +42,7 @@ Partial Public Class EM_frmOrder
                 dgcItem.DataSource = List.ItemData
             End If
         End With
+        Form.Dispose()
     End Sub
     Private Sub btnAutoID_Click(sender As Object, e As EventArgs) Handles btnAutoID.Click
         ' Status 1 is a saved record being viewed, so the number is changed through the re-ID
@@ -62,6 +63,7 @@ Partial Public Class EM_frmOrder
                 .IsAuto = List.Trans.IsAuto
                 If .ShowDialog = DialogResult.OK Then txtOrderID.Text = .EntryID2
             End With
+            Frm.Dispose()
         Else
             If Not BefSave(1) Then Exit Sub
             SetAutoID(True)
@@ -331,6 +333,7 @@ L0:
                 txtMemo1.Focus()
             End If
         End With
+        Form.Dispose()
     End Sub
     Private Sub btnMulti_Click(sender As Object, e As EventArgs) Handles btnMulti.Click
         If Not BefSave(1) Then Exit Sub
@@ -351,6 +354,7 @@ L0:
                 JS_DelRow(List.ItemData, "ItemID", "", 4)
             End If
         End With
+        Form.Dispose()
         flpTools.Options.CloseOnOuterClick = True
         tabDetail.SelectedTabPage = pageItem
     End Sub
@@ -376,6 +380,7 @@ L0:
                 JS_DelRow(List.MacData, "MachineID", "", 4)
             End If
         End With
+        Form.Dispose()
         flpTools.Options.CloseOnOuterClick = True
         tabDetail.SelectedTabPage = pageMac
     End Sub

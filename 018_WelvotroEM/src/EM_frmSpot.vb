@@ -77,6 +77,7 @@ Public Class EM_frmSpot : Inherits JS_Form
             ' The code changes only when the rename dialog is confirmed.
             If .ShowDialog() = DialogResult.OK Then txtSpotID.Text = .ID2
         End With
+        frm.Dispose()
     End Sub
     Private Sub JS_ActionBar1_ClickAdd(Sender As Object, e As EventArgs) Handles JS_ActionBar1.ClickAdd
         ' The new row could otherwise be hidden by the active grid filter.

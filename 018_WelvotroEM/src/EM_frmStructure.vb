@@ -201,6 +201,7 @@ Public Class EM_frmStructure
                 End If
             End If
         End With
+        _List.Dispose()
         flpUltilities.Options.CloseOnOuterClick = True
     End Sub
     Private Sub btnSave_Click(sender As Object, e As EventArgs) Handles btnOrder.Click
@@ -391,6 +392,7 @@ Public Class EM_frmStructure
                 JS_DelRow(List.DetailData, "ItemID", "", 4)
             End If
         End With
+        _List.Dispose()
     End Sub
 #End Region
 

@@ -345,6 +345,7 @@ Public Class EM_frmWork
                 End With
                 Me.dgvDetail.SetFocusedValue(dr("ChildText1"))
             End If
+            .Dispose()
         End With
     End Sub
     ''' <summary>
@@ -475,6 +476,7 @@ Public Class EM_frmWork
                 End With
                 Me.dgvItem.SetFocusedValue(dr("ChildText1"))
             End If
+            .Dispose()
         End With
     End Sub
     ''' <summary>
@@ -623,6 +625,7 @@ Public Class EM_frmWork
             Else
 
             End If
+            .Dispose()
         End With
     End Sub
     Private Sub JS_ActionBar1_ClickAdd(ByVal Sender As System.Object, ByVal e As System.EventArgs) Handles JS_ActionBar1.ClickAdd
