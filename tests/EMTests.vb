@@ -239,6 +239,37 @@ Public Class EMTests
         Assert.Matches("EM\d{4}-\d{4}$", CStr(Value("SELECT MAX(MasterID) FROM EM_tblMaster WHERE DepartID = 'T9ED'")))
     End Sub
 
+    ' A plan whose one line is the blank line that a click on the empty grid adds is refused.
+    <Fact>
+    Public Sub Plan_WithOnlyABlankLineIsNotSaved()
+        Exec("DELETE FROM EM_tblMaster WHERE DepartID = 'T9EB'")
+        Exec("INSERT IGNORE INTO CL_tblObjectList (ObjectID, ObjectName1, IsDepartment) VALUES ('T9EB', 'Tổ trống thử', 1)")
+        JS_dtObject = Nothing
+        Dim screen = Session.Open("EM")
+        Using Session.Answer(DialogResult.OK)
+            Session.Press(screen, "btnAdd")
+            Session.Enter(screen, "slkDepartID", "T9EB")
+            Session.Enter(screen, "cmbPeriodic", "M")
+            Session.Enter(screen, "cmbPeriodID", JS_PeriodID)
+            Session.Enter(screen, "txtMemo1", "Kế hoạch trống")
+            ListOf(Of EM_clsMaster)(screen).DetailNew()
+            Session.Press(screen, "btnSave")
+        End Using
+        Assert.Equal(0, CInt(Value("SELECT COUNT(*) FROM EM_tblMaster WHERE DepartID = 'T9EB'")))
+    End Sub
+
+    ' Undoing an add on an empty list leaves no row to edit.
+    <Fact>
+    Public Sub Category_UndoOfAnAddOnAnEmptyListLeavesNoRowToEdit()
+        Exec("DELETE FROM EM_tblCategory")
+        Dim screen = Session.Open("EMC")
+        Session.Press(screen, "btnAdd")
+        Using Session.Answer(DialogResult.Yes)
+            Session.Press(screen, "btnUndo")
+        End Using
+        Assert.False(Session.Find(Of Button)(screen, "btnEdit").Enabled)
+    End Sub
+
     <Fact>
     Public Sub Order_SavedOnItsScreenWithItsMachineReopens()
         Exec("DELETE FROM EM_tblOrderMac WHERE MachineID = 'T9E2'")
