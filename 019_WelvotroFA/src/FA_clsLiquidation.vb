@@ -295,7 +295,7 @@ Public Class FA_clsLiquidation
             tblData = .ReturnDataTable
         End With
         ' A new voucher gets its server key here. Later saves and detail loads need this MRowID.
-        If tblData.Rows.Count > 0 Then
+        If tblData IsNot Nothing AndAlso tblData.Rows.Count > 0 Then
             drv("MRowID") = tblData.Rows(0)("MRowID")
             ListRead()
             ' IsReturn from the procedure is the save result. No returned row means False.
@@ -337,6 +337,7 @@ Public Class FA_clsLiquidation
             .ParaFR.SessionID = SessionID
             ' The print dialog is modal and blocks until it is closed.
             .ShowDialog()
+            .Dispose()
         End With
     End Sub
 
