@@ -149,7 +149,7 @@ Public Class FA_clsAdjust
         End With
         ' Success comes from IsReturn in the first result row. With no row returned the save
         ' counts as failed and MRowID keeps its old value.
-        If dt.Rows.Count > 0 Then
+        If dt IsNot Nothing AndAlso dt.Rows.Count > 0 Then
             dr("MRowID") = dt.Rows(0).Item("MRowID")
             ListRead()
             Return dt.Rows(0).Item("IsReturn")

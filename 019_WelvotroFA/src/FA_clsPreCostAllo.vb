@@ -204,7 +204,7 @@ Public Class FA_clsPreCostAllo
             .SqlParaAdd("@SessionID", SessionID)
             dt = .ReturnDataTable
         End With
-        If dt.Rows.Count > 0 Then
+        If dt IsNot Nothing AndAlso dt.Rows.Count > 0 Then
             ' The server-assigned key is stored on the row and shown in the controls, so a
             ' later save or print uses it.
             dr("MRowID") = dt.Rows(0)("MRowID")

@@ -310,7 +310,7 @@ Public Class FA_clsPurchase
         ' The server hands back the MRowID, which is written into the row so a new voucher gets
         ' its key. IsReturn decides the result. An empty result returns False and leaves MRowID as
         ' it was.
-        If Data.Rows.Count > 0 Then
+        If Data IsNot Nothing AndAlso Data.Rows.Count > 0 Then
             Row.Item("MRowID") = Data.Rows(0).Item("MRowID")
             ListRead()
             Return CBool(Data.Rows(0).Item("IsReturn"))

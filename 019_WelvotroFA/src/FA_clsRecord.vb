@@ -127,7 +127,7 @@ Public Class FA_clsRecord
         ' result counts as a failed save.
         rsT = SVR.ReturnDataTable()
         SVR = Nothing
-        If rsT.Rows.Count > 0 Then
+        If rsT IsNot Nothing AndAlso rsT.Rows.Count > 0 Then
             ' A new record starts with an empty MRowID, so the key the server gives it is written
             ' back here. Later deletes, prints and line saves need it.
             rsS("MRowID") = rsT.Rows(0).Item("MRowID")
