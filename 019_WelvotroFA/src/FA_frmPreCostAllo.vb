@@ -415,7 +415,7 @@ Public Class FA_frmPreCostAllo
         If iStatus > 1 Then Exit Sub
         If tabList.SelectedTabPage IsNot pageDoc Then Exit Sub
 
-        btnAutoID.Enabled = iStatus = 1
+        btnAutoID.Enabled = iStatus = 1 AndAlso CBool(cmbBranchID.GetColumnValue("IsEdit"))
         DetailLoad()
     End Sub
 

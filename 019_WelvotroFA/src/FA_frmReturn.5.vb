@@ -145,7 +145,7 @@ L0:
         ' to that page loads them instead.
         If iStatus > 1 Then Return
         If Not tabList.SelectedTabPage Is pageDoc Then Return
-        btnAutoID.Enabled = (iStatus = 1)
+        btnAutoID.Enabled = (iStatus = 1) AndAlso cmbBranchID.GetColumnValue("IsEdit")
         DetailLoad()
     End Sub
 
