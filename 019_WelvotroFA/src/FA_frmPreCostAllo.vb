@@ -603,7 +603,7 @@ Public Class FA_frmPreCostAllo
         Select Case iStatus
             Case 2
                 ' The status is decided before the unsaved new row is removed.
-                iStatus = IIf(List.ListCount() < 1, 0, 1)
+                iStatus = IIf(List.ListCount() < 2, 0, 1)
                 List.ListBind.RemoveAt(JS_ActionBar1.Position)
                 List.ListData.AcceptChanges()
 
