@@ -965,7 +965,9 @@ Public Class FA_frmAdjust
 
 L0:
             JS_WaitFormClose()
+            If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation)
         End If
+        Obj.Dispose()
         flpTools.Options.CloseOnOuterClick = True
     End Sub
 

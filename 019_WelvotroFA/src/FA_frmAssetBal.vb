@@ -889,6 +889,7 @@ L0:
                 Libs.JS_Funs.JS_WaitFormClose()
                 If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation)
             End If
+            .Dispose()
         End With
 
         flpTools.Options.CloseOnOuterClick = True
