@@ -361,6 +361,7 @@ Public Class FA_clsPurchase
                     .ParaFR.EntryID = CStr(Row("DocumentID"))
                     .ParaFR.SessionID = SessionID
                     .ShowDialog()
+                    .Dispose()
                 End With
 
             Case "FT"
@@ -371,6 +372,7 @@ Public Class FA_clsPurchase
                     .ParaFR.EntryID = CStr(Row("DocumentID"))
                     .ParaFR.SessionID = SessionID
                     .ShowDialog()
+                    .Dispose()
                 End With
 
         End Select
