@@ -54,6 +54,7 @@ Partial Public Class FA_frmPurchase
 				DetailAddRow()
 				dgvDetail.UpdateSummary()
 ComputeEnd:
+				If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation)
 				Calc.IsCalculating = False
 		End Select
 	End Sub

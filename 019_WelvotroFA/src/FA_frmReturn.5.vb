@@ -66,6 +66,7 @@ Partial Public Class FA_frmReturn
                 DetailAddRow()
                 dgvDetail.UpdateSummary()
 L0:
+                If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation)
                 Calc.IsCalculating = False
         End Select
 
