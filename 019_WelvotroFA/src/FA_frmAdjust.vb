@@ -477,7 +477,7 @@ Public Class FA_frmAdjust
 
                 Dim Value As String
                 Dim Obj As Object
-                Value = dgvDetail.GetRowCellValue(e.RowHandle, e.Column.Name)
+                Value = Convert.ToString(dgvDetail.GetRowCellValue(e.RowHandle, e.Column.Name))
                 Obj = Combo.GetDataSourceRowByKeyValue(Value)
                 If Obj Is Nothing Then Return
 

@@ -417,7 +417,7 @@ Public Class FA_frmAssetBal
                 _Combo = TryCast(dgvDetail.Columns(e.Column.Name).ColumnEdit, Libs.JS_ComboX)
                 If _Combo Is Nothing Then Exit Sub
 
-                Dim _EditValue As String = dgvDetail.GetRowCellValue(e.RowHandle, e.Column.Name)
+                Dim _EditValue As String = Convert.ToString(dgvDetail.GetRowCellValue(e.RowHandle, e.Column.Name))
                 Dim _Item As Object = _Combo.GetDataSourceRowByKeyValue(_EditValue)
                 If _Item Is Nothing Then Exit Sub
 

@@ -34,7 +34,7 @@ Partial Public Class FA_frmLiquidation
                 objCmbX = TryCast(dgvDetail.Columns(e.Column.Name).ColumnEdit, JS_ComboX)
                 If objCmbX Is Nothing Then GoTo NextMove
 
-                Dim strValueKey As String = CStr(dgvDetail.GetRowCellValue(e.RowHandle, e.Column.Name))
+                Dim strValueKey As String = Convert.ToString(dgvDetail.GetRowCellValue(e.RowHandle, e.Column.Name))
                 Dim RowDr As Object = objCmbX.GetDataSourceRowByKeyValue(strValueKey)
                 If RowDr Is Nothing Then GoTo NextMove
 

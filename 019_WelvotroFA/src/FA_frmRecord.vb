@@ -251,7 +251,7 @@ Finish:
 			Case "AssetID"
 				Dim cmb = TryCast(dgvItem.Columns(e.Column.Name).ColumnEdit, JS_ComboX)
 				If cmb Is Nothing Then Exit Sub
-				Dim _Value As String = dgvItem.GetRowCellValue(e.RowHandle, e.Column.Name)
+				Dim _Value As String = Convert.ToString(dgvItem.GetRowCellValue(e.RowHandle, e.Column.Name))
 				Dim dDR = cmb.GetDataSourceRowByKeyValue(_Value)
 				If dDR Is Nothing Then Exit Sub
 				With dR

@@ -34,7 +34,7 @@ Partial Public Class FA_frmReturn
                 Dim lk As JS_ComboX = TryCast(dgvDetail.Columns(e.Column.Name).ColumnEdit, JS_ComboX)
                 If lk Is Nothing Then Exit Sub
 
-                Dim sKey As String = dgvDetail.GetRowCellValue(e.RowHandle, e.Column.Name)
+                Dim sKey As String = Convert.ToString(dgvDetail.GetRowCellValue(e.RowHandle, e.Column.Name))
                 Dim dtv As Object = lk.GetDataSourceRowByKeyValue(sKey)
                 ' When the key is not in the lookup, the row keeps its old asset data.
                 If dtv Is Nothing Then Exit Sub
