@@ -188,7 +188,7 @@ Public Class FA_frmAssetBal
 
                 If Libs.JS_Funs.JS_ErrorValidate(txtMemo1, "") Then Return False
 
-                If dgvDetail.RowCount <= 0 Then
+                If dgvDetail.RowCount <= 0 OrElse (List.DetailData.Rows.Count = 1 AndAlso List.DetailData.Rows(0).Item("AssetID").Equals("")) Then
                     With Libs.JS_Common.JS_Msg
                         .Msg1 = "Anh/Chị chưa nhập chi tiết chứng từ."
                         .Msg2 = "Please input detail"

@@ -269,7 +269,7 @@ Partial Class FA_frmLiquidation
         End If
 
 #Region "Detail "
-        If dgvDetail.RowCount <= 0 Then
+        If dgvDetail.RowCount <= 0 OrElse (List.DetailData.Rows.Count = 1 AndAlso List.DetailData.Rows(0).Item("AssetID").Equals("")) Then
             JS_Msg.Msg1 = "Anh/Chị chưa nhập chi tiết chứng từ."
             JS_Msg.Msg2 = "Please input detail"
             JS_ActionBar1.Msg = JS_Msg

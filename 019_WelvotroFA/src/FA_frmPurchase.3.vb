@@ -267,7 +267,7 @@ Partial Public Class FA_frmPurchase
         End If
 
         'Check detail
-        If Not dgvDetail.RowCount > 0 Then
+        If Not dgvDetail.RowCount > 0 OrElse (List.DetailData.Rows.Count = 1 AndAlso List.DetailData.Rows(0).Item("AssetID").Equals("")) Then
             With JS_Common.JS_Msg
                 .Msg1 = "Anh/Chị chưa nhập chi tiết chứng từ."
                 .Msg2 = "Please input detail"
