@@ -103,7 +103,7 @@ Public Class FA_rptPurchase
     End Sub
 #Region "Run Store"
     ''' <summary>
-    ''' Any exception is swallowed and returns False, so the caller stops without a message.
+    ''' Any exception shows its message and returns False, so the caller stops.
     ''' </summary>
     Function RunSP() As Boolean
         RunSP = False
@@ -127,6 +127,7 @@ Public Class FA_rptPurchase
             ' An empty table still counts as success; only a null result returns False.
             If (Not DataDetail Is Nothing) Then RunSP = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 #End Region
