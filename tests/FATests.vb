@@ -577,6 +577,44 @@ Public Class FATests
         screen.Close()
     End Sub
 
+    ' FT: a voucher whose grid holds only the blank entry line (made by a click on the empty grid) is not saved.
+    <Fact>
+    Public Sub Return_WithOnlyTheBlankLine_IsNotSaved()
+        SaleRows()
+        Dim screen = Session.Open("FT")
+        Session.Press(screen, "btnAdd")
+        For Each v In {"cmbBranchID CN01", "cmbiData 1", "cmbObjectID TFANCC", "cmbStaffID TFANV", "cmbVatAcctID 33311", "cmbTaxImpAcctID 33331", "cmbVatImpAcctID 333121", "cmbEcsAcctID 33321", "txtMemo1 Trống"}
+            Session.Enter(screen, v.Split(" "c)(0), v.Split(" "c)(1))
+        Next
+        Dim grid = Session.Find(Of GridView)(screen, "dgvDetail")
+        grid.GetType().GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(grid, {EventArgs.Empty})
+        Assert.Equal(1, grid.RowCount)
+        Using Session.Answer(DialogResult.OK)
+            Session.Press(screen, "btnSave")
+        End Using
+        Assert.Equal(0, Query("SELECT 1 FROM GA_tblEntry WHERE TransID = 'FT' AND Memo1 = N'Trống'").Rows.Count)
+        screen.Close()
+    End Sub
+
+    ' Each voucher screen: a new voucher undone on an empty list leaves the screen empty.
+    <Theory>
+    <InlineData("FN")>
+    <InlineData("FA")>
+    <InlineData("FE")>
+    Public Sub Voucher_AddUndoneOnAnEmptyList_LeavesItEmpty(code As String)
+        SaleRows()
+        Dim screen = Session.Open(code)
+        Dim findBar = Session.Find(Of JS_FindBar)(screen, "JS_FindBar1")
+        findBar.Except &= " AND (1=0)"
+        findBar.Find()
+        Session.Press(screen, "btnAdd")
+        Using Session.Answer(DialogResult.Yes)
+            Session.Press(screen, "btnUndo")
+        End Using
+        Assert.Equal(0, CInt(CType(screen, JS_Form).iStatus))
+        screen.Close()
+    End Sub
+
     ' FN on credit: its payable (2,200,000 on 331) is on the voucher's own debt document, so DM36 (payables by document) lists it.
     <Fact>
     Public Sub Purchase_OnCredit_ShowsInThePayablesByDocument()
