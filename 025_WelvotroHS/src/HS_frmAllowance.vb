@@ -344,15 +344,15 @@ EndFunc:
     Private Sub JS_ActionBar1_ClickUndo(ByVal Sender As System.Object, ByVal e As System.EventArgs) Handles JS_ActionBar1.ClickUndo
         Select Case iStatus
             Case 2
+                ' Undoing an add removes the unsaved row at the current position. Undoing an edit
+                ' rejects the changed values and re-reads the document.
+                List.ListBind.RemoveAt(JS_ActionBar1.Position)
+                List.ListData.AcceptChanges()
                 If List.ListCount < 1 Then
                     iStatus = 0
                 Else
                     iStatus = 1
                 End If
-                ' Undoing an add removes the unsaved row at the current position. Undoing an edit
-                ' rejects the changed values and re-reads the document.
-                List.ListBind.RemoveAt(JS_ActionBar1.Position)
-                List.ListData.AcceptChanges()
             Case 3
                 iStatus = 1
                 List.ListData.RejectChanges()

@@ -386,10 +386,10 @@ Public Class HS_frmLoan
 
         Select Case iStatus
             Case 2
-                If List.ListCount < 1 Then iStatus = 0 Else iStatus = 1
                 ' Undo of an add removes the unsaved row at the current position.
                 List.ListBind.RemoveAt(JS_ActionBar1.Position)
                 List.ListData.AcceptChanges()
+                If List.ListCount < 1 Then iStatus = 0 Else iStatus = 1
             Case 3
                 iStatus = 1
                 ' Undo of an edit restores the values the header had before editing.
