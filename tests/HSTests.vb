@@ -352,6 +352,38 @@ Public Class HSTests
         Assert.Equal(0, Session.Find(Of GridView)(Session.Open("HSG"), "dgvList").RowCount)
     End Sub
 
+    ' HSA for a user who is no administrator lists the menu's own batches, not HSG's.
+    <Fact>
+    Public Sub Allowance_ListsItsMenusBatchesToAUserWhoIsNoAdministrator()
+        Staff()
+        Exec("INSERT INTO HS_tblAllowance (MRowID, BranchID, PeriodID, MenuID, CreatorID) VALUES ('HSTA', 'CN01', '" & JS_PeriodID & "', 'HSA', '" & JS_LoginID & "'), " &
+             "('HSTG', 'CN01', '" & JS_PeriodID & "', 'HSG', '" & JS_LoginID & "')")
+        Dim admin = JS_IsAdmin
+        JS_IsAdmin = False
+        Try
+            Dim list = Session.Find(Of GridView)(Session.Open("HSA"), "dgvList")
+            Assert.Equal({"HSTA"}, Enumerable.Range(0, list.RowCount).Select(Function(i) CStr(list.GetRowCellValue(i, "MRowID"))))
+        Finally
+            JS_IsAdmin = admin
+        End Try
+    End Sub
+
+    ' Each document screen: a new document undone on an empty list leaves no document to edit.
+    <Theory>
+    <InlineData("HSA")>
+    <InlineData("HSP")>
+    <InlineData("HSB")>
+    <InlineData("HSL")>
+    Public Sub Documents_AddUndoneOnAnEmptyListLeavesNothingToEdit(code As String)
+        Staff()
+        Dim screen = Session.Open(code)
+        Session.Press(screen, "btnAdd")
+        Using Session.Answer(DialogResult.Yes)
+            Session.Press(screen, "btnUndo")
+        End Using
+        Assert.False(Session.Find(Of Control)(screen, "btnEdit").Enabled)
+    End Sub
+
     ' HSG: goods worth less than the allowance are refused with the employees they fall short for, and nothing is saved.
     <Fact>
     Public Sub AllowanceGoods_WorthLessThanTheAllowanceAreRefused()
