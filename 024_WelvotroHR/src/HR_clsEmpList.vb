@@ -304,14 +304,15 @@ Public Class HR_clsEmpList
     End Function
     Public Sub ListPrint()
         Dim dr = ListPosition()
-        Dim f As New HR_prtEmpList()
-        With f
-            .SessionID = SessionID
-            ' The print form finds the staff record by EmpRowID, so an unsaved row should not be
-            ' printed.
-            .EmpRowID = dr.Item("EmpRowID")
-            .ShowDialog()
-        End With
+        Using f As New HR_prtEmpList()
+            With f
+                .SessionID = SessionID
+                ' The print form finds the staff record by EmpRowID, so an unsaved row should not be
+                ' printed.
+                .EmpRowID = dr.Item("EmpRowID")
+                .ShowDialog()
+            End With
+        End Using
     End Sub
 #End Region
 
@@ -358,7 +359,7 @@ Public Class HR_clsEmpList
             .SqlCmdType = CommandType.StoredProcedure
             .SqlText = "HR_spEmpSalary_Imp"
             .SqlParaClear()
-            .SqlParaAdd("@@UserID", JS_Common.JS_LoginID)
+            .SqlParaAdd("@UserID", JS_Common.JS_LoginID)
             .SqlParaAdd("@OutputName", JS_Common.JS_OutputName)
             .ExecNonTrans()
         End With
