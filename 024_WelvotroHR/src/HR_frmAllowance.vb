@@ -277,7 +277,7 @@ Public Class HR_frmAllowance
     Private Sub JS_ActionBar1_ClickUndo(Sender As Object, e As EventArgs) Handles JS_ActionBar1.ClickUndo
         Select Case iStatus
             Case 2
-                If List.ListCount >= 1 Then
+                If List.ListCount >= 2 Then
                     iStatus = 1
                 Else
                     iStatus = 0

@@ -149,7 +149,7 @@ Public Class HR_frmEmpAddr
     Private Sub JS_ActionBar1_ClickUndo(ByVal Sender As Object, ByVal e As System.EventArgs) Handles JS_ActionBar1.ClickUndo
         Select Case iStatus
             Case 2
-                If List.ListCount < 1 Then iStatus = 0 Else iStatus = 1
+                If List.ListCount < 2 Then iStatus = 0 Else iStatus = 1
                 List.ListBind.RemoveAt(JS_ActionBar1.Position)
                 List.ListData.AcceptChanges()
             Case 3

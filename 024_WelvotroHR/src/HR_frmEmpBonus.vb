@@ -118,7 +118,7 @@ Public Class HR_frmEmpBonus
     Private Sub JS_ActionBar1_ClickUndo(Sender As Object, e As System.EventArgs) Handles JS_ActionBar1.ClickUndo
         Select Case iStatus
             Case STATUS_ADDNEW
-                If List.ListCount() < 1 Then
+                If List.ListCount() < 2 Then
                     iStatus = STATUS_EMPTY
                 Else
                     iStatus = STATUS_SHOW

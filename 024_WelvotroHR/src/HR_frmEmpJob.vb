@@ -179,7 +179,7 @@ Public Class HR_frmEmpJob
         Select Case iStatus
             Case ItemAdd
                 ' The status is chosen before the added row is removed.
-                If List.ListCount() < 1 Then iStatus = ItemSearch Else iStatus = ItemRead
+                If List.ListCount() < 2 Then iStatus = ItemSearch Else iStatus = ItemRead
                 List.ListBind.RemoveAt(JS_ActionBar1.Position)
                 List.ListData.AcceptChanges()
             Case ItemEdit

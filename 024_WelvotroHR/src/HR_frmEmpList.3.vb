@@ -322,7 +322,7 @@ Partial Public Class HR_frmEmpList
 	Private Sub JS_ActionBar1_ClickUndo(Sender As Object, e As EventArgs) Handles JS_ActionBar1.ClickUndo
 		Select Case iStatus
 			Case 2
-				If List.ListCount<1 Then
+				If List.ListCount<2 Then
 					iStatus=0
 				Else
 					iStatus=1

@@ -133,7 +133,7 @@ Public Class HR_frmEmpQuit
     Private Sub JS_ActionBar1_ClickUndo(ByVal Sender As System.Object, e As EventArgs) Handles JS_ActionBar1.ClickUndo
         Select Case iStatus
             Case 2
-                If List.ListCount() < 1 Then
+                If List.ListCount() < 2 Then
                     iStatus = 0
                 Else
                     iStatus = 1

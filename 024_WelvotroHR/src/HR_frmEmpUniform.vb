@@ -130,7 +130,7 @@ Public Class HR_frmEmpUniform
         ' iStatus: 0 = no rows, 1 = browsing, 2 = adding, 3 = editing.
         Select Case iStatus
             Case 2
-                If List.ListCount >= 1 Then
+                If List.ListCount >= 2 Then
                     iStatus = 1
                 Else
                     iStatus = 0

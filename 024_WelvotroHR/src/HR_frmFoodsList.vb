@@ -167,7 +167,7 @@ Public Class HR_frmFoodsList
     Private Sub JS_ActionBar1_ClickUndo(ByVal Sender As Object, ByVal e As System.EventArgs) Handles JS_ActionBar1.ClickUndo
         Select Case iStatus
             Case 2 ' Them moi
-                If List.ListCount >= 1 Then
+                If List.ListCount >= 2 Then
                     iStatus = 1
                 Else
                     iStatus = 0
