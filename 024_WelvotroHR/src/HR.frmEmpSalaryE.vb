@@ -173,8 +173,8 @@ Public Class HR_frmEmpSalaryE
                 .Rows(iLoop).ClearErrors()
 
                 'Validate
-                If .Rows(iLoop).Item("SalaryID").Equals("") Then .Rows(iLoop).SetColumnError("SalaryID", "Ô này bắt buộc nhập.")
-                If .Rows(iLoop).Item("PITID").Equals("") Then .Rows(iLoop).SetColumnError("PITID", "Ô này bắt buộc nhập.")
+                If .Rows(iLoop).Item("SalaryID") Is DBNull.Value OrElse .Rows(iLoop).Item("SalaryID").Equals("") Then .Rows(iLoop).SetColumnError("SalaryID", "Ô này bắt buộc nhập.")
+                If .Rows(iLoop).Item("PITID") Is DBNull.Value OrElse .Rows(iLoop).Item("PITID").Equals("") Then .Rows(iLoop).SetColumnError("PITID", "Ô này bắt buộc nhập.")
 
                 ' The bonus must be at least the bonus advance. Both cells are marked so the user
                 ' sees the pair.

@@ -168,7 +168,7 @@ Public Class HR_frmEmpContractE
             For I = 0 To .Rows.Count - 1
                 .Rows(I).ClearErrors()
                 '-----------------------------------------------------------------------
-                If .Rows(I)("ContractID").Equals("") Then .Rows(I).SetColumnError("ContractID", "Ô (cell) này bắt buộc nhập.")
+                If .Rows(I)("ContractID") Is DBNull.Value OrElse .Rows(I)("ContractID").Equals("") Then .Rows(I).SetColumnError("ContractID", "Ô (cell) này bắt buộc nhập.")
                 '-----------------------------------------------------------------------
                 If DateDiff(DateInterval.Day, .Rows(I)("Date1"), .Rows(I)("Date2")) < 0 Then .Rows(I).SetColumnError("Date1", "Từ ngày phải <= Đến ngày.")
                 '--------------------------------------------------------------------------------------

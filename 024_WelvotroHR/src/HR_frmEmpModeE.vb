@@ -123,7 +123,7 @@ Public Class HR_frmEmpModeE
                 ' flagged.
                 .Rows(i).ClearErrors()
 
-                If .Rows(i).Item("KindID").Equals("") Then .Rows(i).SetColumnError("KindID", _
+                If .Rows(i).Item("KindID") Is DBNull.Value OrElse .Rows(i).Item("KindID").Equals("") Then .Rows(i).SetColumnError("KindID", _
              "Mã phân loại không được bỏ trống.")
 
                 ' Same-day ranges pass. Only a Date2 earlier than Date1 is flagged, for example
