@@ -101,7 +101,7 @@ Public Class HR_rptEmpAcciHist : Inherits JS_Form
             .iReturn = _iReturn
             .OptionText = AP_Branch1.TextSelected + AP_DepartmentList.TextSelected + AP_JobtitleList.TextSelected
         End With
-        ' RunSP returns False when the call throws or yields no table, so nothing is shown and
+        ' RunSP returns False when the call throws or yields no table, so no report is shown and
         ' DataList keeps its previous rows.
         If RunSP(_ParaFR) = False Then Exit Sub
 
@@ -156,6 +156,7 @@ Public Class HR_rptEmpAcciHist : Inherits JS_Form
             End With
             If DataList IsNot Nothing Then bRunSQL = True
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, Me.Text)
         End Try
         Return bRunSQL
     End Function
