@@ -484,7 +484,7 @@ Partial Public Class HR_frmEmpList
 		flpImp.Options.CloseOnOuterClick=True
 	End Sub
 	Private Sub btnUpd_Click(sender As Object, e As EventArgs) Handles btnUpd.Click
-		flpTools.Options.CloseOnOuterClick=False
+		flpImp.Options.CloseOnOuterClick=False
 		With New AP_ImportExcel
 			.Excel="HRE.xlsx"
 			If .ShowDialog()=DialogResult.OK Then
@@ -504,8 +504,8 @@ Partial Public Class HR_frmEmpList
 				End With
 			End If
 		End With
-		flpTools.HidePopup()
-		flpTools.Options.CloseOnOuterClick=True
+		flpImp.HidePopup()
+		flpImp.Options.CloseOnOuterClick=True
 	End Sub
 	Private Sub btnJob_Click(sender As Object, e As EventArgs)
 		flpTools.Options.CloseOnOuterClick=False
@@ -550,7 +550,7 @@ Partial Public Class HR_frmEmpList
 		flpTools.Options.CloseOnOuterClick=True
 	End Sub
 	Private Sub btnSalaryA_Click(sender As Object, e As EventArgs) Handles btnSalaryA.Click
-		flpTools.Options.CloseOnOuterClick=False
+		flpImp.Options.CloseOnOuterClick=False
 		With New AP_ImportExcel
 			.Excel="HRESA.xlsx"
 			If .ShowDialog()=DialogResult.OK Then
@@ -560,11 +560,11 @@ Partial Public Class HR_frmEmpList
 				JS_WaitFormClose()
 			End If
 		End With
-		flpTools.HidePopup()
-		flpTools.Options.CloseOnOuterClick=True
+		flpImp.HidePopup()
+		flpImp.Options.CloseOnOuterClick=True
 	End Sub
 	Private Sub btnPunish_Click(sender As Object, e As EventArgs) Handles btnPunish.Click
-		flpTools.Options.CloseOnOuterClick=False
+		flpImp.Options.CloseOnOuterClick=False
 		With New AP_ImportExcel
 			.Excel="HREP.xlsx"
 			If .ShowDialog()=DialogResult.OK Then
@@ -574,8 +574,8 @@ Partial Public Class HR_frmEmpList
 				JS_WaitFormClose()
 			End If
 		End With
-		flpTools.HidePopup()
-		flpTools.Options.CloseOnOuterClick=True
+		flpImp.HidePopup()
+		flpImp.Options.CloseOnOuterClick=True
 	End Sub
 #End Region
 End Class

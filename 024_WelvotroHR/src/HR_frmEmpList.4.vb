@@ -10,11 +10,11 @@ Partial Public Class HR_frmEmpList
 
 #Region "Chuẩn IPO của mindmap"
     ''' <summary>
-    ''' Each import keeps the tools flyout open while its dialog is up, since a click on the modal
+    ''' Each import keeps the import flyout open while its dialog is up, since a click on the modal
     ''' dialog would otherwise count as an outer click; the setting is restored at the end.
     ''' </summary>
     Private Sub btnAddr_Click(sender As Object, e As EventArgs) Handles btnAddr.Click
-        flpTools.Options.CloseOnOuterClick = False
+        flpImp.Options.CloseOnOuterClick = False
         Dim Form = New AP_ImportExcel With {
                 .Excel = "HRER.xlsx"
         }
@@ -27,13 +27,13 @@ Partial Public Class HR_frmEmpList
         End If
         Form.Dispose()
         Form = Nothing
-        flpTools.HidePopup()
-        flpTools.Options.CloseOnOuterClick = True
+        flpImp.HidePopup()
+        flpImp.Options.CloseOnOuterClick = True
     End Sub
 
     'Nhập ngân hàng
     Private Sub btnBank_Click(sender As Object, e As EventArgs) Handles btnBank.Click
-        flpTools.Options.CloseOnOuterClick = False
+        flpImp.Options.CloseOnOuterClick = False
         Dim Form = New AP_ImportExcel With {
                 .Excel = "HREB.xlsx"
         }
@@ -45,12 +45,12 @@ Partial Public Class HR_frmEmpList
         End If
         Form.Dispose()
         Form = Nothing
-        flpTools.HidePopup()
-        flpTools.Options.CloseOnOuterClick = True
+        flpImp.HidePopup()
+        flpImp.Options.CloseOnOuterClick = True
     End Sub
 
     Private Sub btnFamily_Click(sender As Object, e As EventArgs) Handles btnFamily.Click
-        flpTools.Options.CloseOnOuterClick = False
+        flpImp.Options.CloseOnOuterClick = False
         Dim Form = New AP_ImportExcel With {
                 .Excel = "HREF.xlsx"
         }
@@ -62,13 +62,13 @@ Partial Public Class HR_frmEmpList
         End If
         Form.Dispose()
         Form = Nothing
-        flpTools.HidePopup()
-        flpTools.Options.CloseOnOuterClick = True
+        flpImp.HidePopup()
+        flpImp.Options.CloseOnOuterClick = True
     End Sub
 
     'Nhập nghỉ việc
     Private Sub btnQuit_Click(sender As Object, e As EventArgs) Handles btnQuit.Click
-        flpTools.Options.CloseOnOuterClick = False
+        flpImp.Options.CloseOnOuterClick = False
         Dim Form = New AP_ImportExcel With {
                 .Excel = "HREQ.xlsx"
         }
@@ -80,15 +80,15 @@ Partial Public Class HR_frmEmpList
         End If
         Form.Dispose()
         Form = Nothing
-        flpTools.HidePopup()
-        flpTools.Options.CloseOnOuterClick = True
+        flpImp.HidePopup()
+        flpImp.Options.CloseOnOuterClick = True
     End Sub
 
     Private Sub btnLock_Click(sender As Object, e As EventArgs) Handles btnLock.Click
         ' Locking needs at least one checked row; with none, nothing opens and the flyout setting
         ' is left untouched.
         If dgvList.CheckSelection.SelectedCount <= 0 Then Exit Sub
-        flpTools.Options.CloseOnOuterClick = False
+        flpImp.Options.CloseOnOuterClick = False
         Dim Form = New AP.CL_frmLock With {
             .ColID = "EmpID",
             .GridView = dgvList,
@@ -99,7 +99,7 @@ Partial Public Class HR_frmEmpList
             JS_FindBar1.Find()
         End If
         Form = Nothing
-        flpTools.Options.CloseOnOuterClick = True
+        flpImp.Options.CloseOnOuterClick = True
     End Sub
 
 #End Region
