@@ -329,8 +329,9 @@ Public Class HR_clsEmpList
             .SqlParaAdd("@CreatorID", JS_Common.JS_LoginID)
             .SqlParaAdd("@OutputName", JS_Common.JS_OutputName)
 
-            ' The import result replaces ListData; ListBind is not pointed at the new table here.
+            ' The import result replaces ListData, so ListBind is pointed at the new table as in ListLoad.
             ListData = .ReturnDataTable
+            ListBind.DataSource = ListData
         End With
     End Sub
 
