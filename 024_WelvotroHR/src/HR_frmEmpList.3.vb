@@ -479,6 +479,7 @@ Partial Public Class HR_frmEmpList
 				JS_ActionBar1.DataSource=List.ListBind
 				JS_WaitFormClose()
 			End If
+			.Dispose()
 		End With
 		flpImp.HidePopup()
 		flpImp.Options.CloseOnOuterClick=True
@@ -503,6 +504,7 @@ Partial Public Class HR_frmEmpList
 					End If
 				End With
 			End If
+			.Dispose()
 		End With
 		flpImp.HidePopup()
 		flpImp.Options.CloseOnOuterClick=True
@@ -559,6 +561,7 @@ Partial Public Class HR_frmEmpList
 				JS_ShowAlert(Me,"Đã import Phụ cấp theo lương. Anh/Chị vui lòng kiểm tra lại.","Thông báo . . .")
 				JS_WaitFormClose()
 			End If
+			.Dispose()
 		End With
 		flpImp.HidePopup()
 		flpImp.Options.CloseOnOuterClick=True
@@ -573,6 +576,7 @@ Partial Public Class HR_frmEmpList
 				DetailLoad()
 				JS_WaitFormClose()
 			End If
+			.Dispose()
 		End With
 		flpImp.HidePopup()
 		flpImp.Options.CloseOnOuterClick=True
