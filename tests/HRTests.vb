@@ -32,6 +32,7 @@ Public Class HRTests
                          "EmpPunish", "EmpUniform", "FoodsEmp", "Maternity"}
             Exec("DELETE FROM HR_tbl" & t & " WHERE EmpRowID IN ('" & Emp & "', 'THR2', 'THR3')")
         Next
+        Exec("DELETE FROM HR_tblEmpList WHERE EmpID = 'THR3'")
         Exec("DELETE FROM HR_tblEmpSalaryA WHERE RowID = 'THR1P'")
         Exec("DELETE FROM HR_tblMaternityDetail WHERE RowID = 'THR1P'")
         Exec("DELETE FROM HT_tblShiftList WHERE ShiftID = 'THRS'")
@@ -125,6 +126,39 @@ Public Class HRTests
         Assert.Equal("Y3", CStr(saved.Rows(0)("ContractID")))
         Assert.Equal(#2027-01-01#, CDate(saved.Rows(0)("Date2")))
         Assert.Equal("HD-THR1", CStr(contracts.GetRowCellValue(0, "DocumentID")))
+    End Sub
+
+    ' Undoing the only contract added on an employee with none leaves the contract editor empty (status 0), not browsing a row.
+    <Fact>
+    Public Sub EmpList_ContractEditor_UndoOfTheOnlyNewRowLeavesItEmpty()
+        Employee()
+        Dim screen = Session.Open("HRE")
+        Dim list = Session.Find(Of GridView)(screen, "dgvList")
+        list.FocusedRowHandle = RowOf(list, "EmpID", Emp)
+        Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabDetail").SelectedTabPage = Session.Find(Of DevExpress.XtraTab.XtraTabPage)(screen, "pageContract")
+        Application.DoEvents()
+        Dim status As Byte = 9
+        OnDialog(Of HR_frmEmpContract)(Sub(f)
+                                           Session.Press(f, "btnAdd")
+                                           Using Session.Answer(DialogResult.Yes)
+                                               Session.Press(f, "btnUndo")
+                                           End Using
+                                           status = f.iStatus
+                                       End Sub, Sub() DoubleClick(Session.Find(Of GridView)(screen, "dgvContract")))
+        Assert.Equal(CByte(0), status)
+    End Sub
+
+    ' HRE's employee import (Nhập nhân viên) lists the sheet's new employee.
+    <Fact>
+    Public Sub EmpList_Import_ListsTheSheetsNewEmployee()
+        Dispose()
+        Dim screen = Session.Open("HRE")
+        Dim group = Session.Find(Of DevExpress.XtraEditors.GroupControl)(screen, "grbList")
+        group.PerformCustomButtonClick(group.CustomHeaderButtons(0))
+        HATests.Import(HATests.Workbook("HR_tmpEmpList", {"EmpID", "EmpName"}, {"THR3", "Nhân viên HR 3"}), Sub() Session.Press(screen, "btnImp"))
+        Dim list = Session.Find(Of GridView)(screen, "dgvList")
+        Assert.Equal(1, list.RowCount)
+        Assert.Equal("THR3", CStr(list.GetRowCellValue(0, "EmpID")))
     End Sub
 
     ' HRE's editor of the modes' list (Chế độ khác, from the tab's tools) offers the open day shifts in its shift column.
