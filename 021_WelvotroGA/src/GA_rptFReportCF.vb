@@ -88,7 +88,7 @@ Public Class GA_rptFReportCF
     End Sub
 
     ''' <summary>
-    ''' Returns True only when a table comes back. Any exception gives False.
+    ''' Returns True only when a table comes back. Any exception is shown and gives False.
     ''' </summary>
     Public Function RunSP() As Boolean
         RunSP = False
@@ -114,7 +114,7 @@ Public Class GA_rptFReportCF
             End With
             If (DataDetail Is Nothing) = False Then RunSP = True
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 

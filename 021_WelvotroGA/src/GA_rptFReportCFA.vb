@@ -103,7 +103,7 @@ Public Class GA_rptFReportCFA
 
     Function RunSP() As Boolean
         RunSP = False
-        ' Any error is swallowed and returns False, so Print stops without a message.
+        ' Any error is shown to the user and returns False, so Print stops.
         Try
             With JS_SVR
                 .SqlCmdType = CommandType.StoredProcedure
@@ -123,6 +123,7 @@ Public Class GA_rptFReportCFA
             '-Dropdown
             If Not DataList Is Nothing Then RunSP = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 

@@ -117,7 +117,7 @@ Public Class GA_rptInvCheck
     End Sub
 
     ''' <summary>
-    ''' There is no explicit False return, so an exception (swallowed here) or a Nothing table both
+    ''' There is no explicit False return, so an exception (shown here) or a Nothing table both
     ''' return False, and Print stops before showing anything.
     ''' </summary>
     Private Function RunSP() As Boolean
@@ -138,6 +138,7 @@ Public Class GA_rptInvCheck
             End With
             If DataList IsNot Nothing Then Return True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 

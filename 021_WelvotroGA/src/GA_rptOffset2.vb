@@ -118,10 +118,11 @@ Public Class GA_rptOffset2
                 .SqlParaAdd("@OutputName", JS_OutputName)
                 DataDetail = .ReturnDataTable
             End With
-            ' Returns False on any exception or a Nothing table, and Print then shows nothing.
+            ' Returns False on any exception (after showing its message) or a Nothing table, and
+            ' Print then shows no report.
             If Not (DataDetail Is Nothing) Then RunSP = True
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Function
