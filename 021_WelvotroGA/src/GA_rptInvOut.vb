@@ -118,7 +118,7 @@ Public Class GA_rptInvOut
                     .PivotStr = "SELECT * FROM [z" & JS_OutputName & "_GA_tmpInvOut2]"
                 End With
                 FR.MenuFR.PivotShow(dv)
-            Case Else
+            Case 1
                 FR.MenuFR.ReportShow(ParaFR)
         End Select
     End Sub
@@ -163,8 +163,8 @@ Public Class GA_rptInvOut
         On Error GoTo L0
         JS_WaitFormShow()
         ' Print(0) reruns the stored procedure, which refills the [z<OutputName>_GA_tmpInvOut2]
-        ' table that this export reads, so it must come before Export. The value 0 falls to Case
-        ' Else, so the printed report opens as well.
+        ' table that this export reads, so it must come before Export. The value 0 opens no
+        ' view.
         Print(0)
         If PrintDone = False Then GoTo L0
         With New HTKK33X
