@@ -187,6 +187,34 @@ Public Class GATests
         Session.Press(screen, "btnGrid")
         Assert.Equal({"TGA2 TGA1 600", "TGA2 TGA3 400", "TGA2 TGA1 50"}, Enumerable.Range(0, grid.RowCount).Select(Function(i) grid.GetRowCellValue(i, "DebAcctID") & " " & grid.GetRowCellValue(i, "CrdAcctID") & " " & CDec(grid.GetRowCellValue(i, "BaseAmt")).ToString("0")).ToArray())
     End Sub
+    ' The journal's option changed and printed before the grid: the grid takes that option's bands.
+    <Fact>
+    Public Sub Journal_OptionPrintedBeforeTheGrid_GridsWithThatOptionsBands()
+        Dim screen = Session.Open("GA15")
+        Session.Find(Of AP_Option2)(screen, "AP_Option21").Value = 2
+        Session.Press(screen, "btnPrint")
+        Session.Press(screen, "btnGrid")
+        Assert.Contains("Tài khoản", Session.Find(Of DevExpress.XtraGrid.Views.BandedGrid.BandedGridView)(screen, "dgbGrid").Bands.Cast(Of DevExpress.XtraGrid.Views.BandedGrid.GridBand).Select(Function(b) b.Caption))
+    End Sub
+    ' A ledger reached from another report opens on the layout that report asks for.
+    <Fact>
+    Public Sub Ledger_ReachedFromAReport_TakesItsLayout()
+        Dim main = Session.Open("GA11").MdiParent
+        Welvotro.AP.AP_Menu.FR_Call(New JS_ParaFR With {.ModuleID = "GA", .MenuID = "GA12", .iReport = 2, .Date1 = Today, .Date2 = Today})
+        Assert.Equal(2, CInt(Session.Find(Of AP_Option2)(main.MdiChildren.Single(Function(f) f.Name = "GA_rptLedger"), "AP_Option21").Value))
+    End Sub
+    ' The VAT-in list's HTKK export runs the list for its file alone: no printed report opens.
+    <Fact>
+    Public Sub InvoiceInList_HTKKExport_OpensNoPrintedReport()
+        Dim screen = Session.Open("GA31")
+        Session.Find(Of AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date1 = #1/1/2031#
+        Session.Find(Of AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date2 = #1/31/2031#
+        Using Session.Answer(DialogResult.OK)
+            Session.Find(Of JS_Button)(screen, "btnPrint").MenuStrip.Items("mnuHTKK").PerformClick()
+            Application.DoEvents()
+        End Using
+        Assert.Empty(screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster))
+    End Sub
     ' One transaction kind picked in the journal: that kind's lines alone.
     <Fact>
     Public Sub Journal_WithOneTransactionKindPicked_ListsOnlyThatKind()
@@ -286,6 +314,19 @@ Public Class GATests
         ' The save reads the rule's lines back from the database.
         Dim lines = Session.Find(Of GridView)(screen, "dgvDetail")
         Assert.Equal({"154T J1 60", "154T J2 40"}, Enumerable.Range(0, lines.RowCount).Select(Function(i) lines.GetRowCellValue(i, "AcctID") & " " & lines.GetRowCellValue(i, "JobID") & " " & CDec(lines.GetRowCellValue(i, "Ratio")).ToString("0")).ToArray())
+    End Sub
+
+    ' Undo of a first rule added to an empty list leaves no rule to delete.
+    <Fact>
+    Public Sub AllocationSetup_FirstRuleUndone_LeavesNothingToDelete()
+        Exec("DELETE FROM GA_tblAllocateDetail")
+        Exec("DELETE FROM GA_tblAllocate")
+        Dim screen = Session.Open("GAS")
+        Session.Press(screen, "btnAdd")
+        Using Session.Answer(DialogResult.OK)
+            Session.Press(screen, "btnUndo")
+        End Using
+        Assert.False(Session.Find(Of Button)(screen, "btnDel").Enabled)
     End Sub
 
     <Fact>
