@@ -48,10 +48,14 @@ Public Class FR_clsFastReportSQL
         If ListBind.Position >= 0 Then
             Dim c = ListData.Rows.Count
             Dim drPrior = ListPosition()
+            Dim n = c + 1
+            Do While ListData.Select("DataID = 'DT" & n.ToString & "'").Length > 0
+                n += 1
+            Loop
             With dr
                 .Item("iRowID") = 0
                 .Item("MRowID") = MRowID
-                .Item("DataID") = "DT" & (c + 1).ToString
+                .Item("DataID") = "DT" & n.ToString
                 ' For example, with 2 rows and a row selected, the new row gets DT3 and a copy of
                 ' the selected row's query with every "2]" changed to "3]".
                 .Item("SQLQuery") = Replace(drPrior("SQLQuery"), c.ToString & "]", (c + 1).ToString & "]")
