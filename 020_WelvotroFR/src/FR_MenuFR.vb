@@ -28,6 +28,7 @@ Public Module FR_MenuFR
             With New FR_frmPivotList
                 .Pivot = _Pivot
                 .ShowDialog()
+                .Dispose()
             End With
         Else
             _Pivot.PivotAdd()

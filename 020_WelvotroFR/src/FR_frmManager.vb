@@ -145,6 +145,7 @@ Public Class FR_frmManager
             .ShowDialog()
             ' Reload after the dialog closes so query edits made there show in the detail grid.
             SQLLoad()
+            .Dispose()
         End With
     End Sub
     ''' <summary>
