@@ -239,6 +239,33 @@ Public Class ReportTests
         Assert.False(opened)
     End Sub
 
+    <Fact>
+    Public Sub Template_WithoutAFileIsNotWrittenFromTheTemplateLoadedBefore()
+        Dim report As New FR_clsFastReport
+        report.FRField.MRowID = "FRCLA01"
+        Assert.True(report.ReportFile())
+        Dim blank As New FR_clsFastReportField With {.MRowID = "T" & Now.Ticks Mod 100000000, .FolderName = "CL"}
+        blank.ReportID = blank.MRowID : blank.FileName = blank.MRowID & ".frx"
+        Assert.True(blank.DataSave(True))
+        report.FRField.MRowID = blank.MRowID
+        Assert.False(report.ReportFile())
+    End Sub
+
+    <Fact>
+    Public Sub TemplateQuery_AddedAfterADeleteTakesAFreeDataID()
+        Dim query As New FR_clsFastReportSQL With {.MRowID = "T" & Now.Ticks Mod 100000000, .SQLQuery = "SELECT 1"}
+        For i = 1 To 3
+            query.DataID = "DT" & i
+            Assert.True(query.ListSave())
+        Next
+        query.ListLoad()
+        query.iRowID = query.ListData.Rows(1)("iRowID")
+        Assert.True(query.ListDel())
+        query.ListLoad()
+        query.ListBind.MoveLast()
+        Assert.Equal("DT4", CStr(query.ListAdd()("DataID")))
+    End Sub
+
     Private Shared Sub SaveAccount(id As String, name As String)
         Dim accounts As New Welvotro.CL.CL_clsAccountList With {.iSave = 2}
         accounts.ListLoad(" WHERE (AccountID='" & id & "')")
