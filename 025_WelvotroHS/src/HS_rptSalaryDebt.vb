@@ -92,7 +92,7 @@ Public Class HS_rptSalaryDebt
     Public Property ParaFR As New JS_ParaFR
     ''' <summary>
     ''' Returns True only when a table comes back; any exception is caught and leaves False, so
-    ''' Print stops without a message.
+    ''' Print stops after its message.
     ''' </summary>
     Public Function RunSP() As Boolean
         RunSP = False
@@ -111,6 +111,7 @@ Public Class HS_rptSalaryDebt
 
             If DataDetail IsNot Nothing Then RunSP = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
     Private Sub Me_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load

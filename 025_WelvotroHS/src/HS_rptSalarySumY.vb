@@ -201,7 +201,7 @@ Public Class HS_rptSalarySumY
     End Sub
 
     ''' <summary>
-    ''' Any exception is swallowed, so the caller only sees False.
+    ''' Any exception is shown, and the caller sees False.
     ''' </summary>
     Public Function RunSP() As Boolean
         RunSP = False
@@ -227,6 +227,7 @@ Public Class HS_rptSalarySumY
             ' Only a Nothing result counts as failure. An empty table returns True.
             If Not DataDetail Is Nothing Then RunSP = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 
