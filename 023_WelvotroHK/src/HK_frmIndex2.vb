@@ -155,7 +155,7 @@ Public Class HK_frmIndex2
     Private Sub JS_ActionBar1_ClickUndo(ByVal Sender As Object, ByVal e As EventArgs) Handles JS_ActionBar1.ClickUndo
         Select Case iStatus
             Case 2
-                iStatus = IIf(List.ListCount < 1, 0, 1)
+                iStatus = IIf(List.ListCount < 2, 0, 1)
                 List.ListBind.RemoveAt(JS_ActionBar1.Position)
                 List.ListData.AcceptChanges()
             Case 3

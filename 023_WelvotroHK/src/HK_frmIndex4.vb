@@ -304,7 +304,7 @@ Public Class HK_frmIndex4
     Private Sub JS_ActionBar1_ClickUndo(ByVal Sender As Object, ByVal e As EventArgs) Handles JS_ActionBar1.ClickUndo
         Select Case iStatus
             Case 2
-                If List.ListCount < 1 Then iStatus = 0 Else iStatus = 1
+                If List.ListCount < 2 Then iStatus = 0 Else iStatus = 1
                 ' Undoing an add drops the unsaved new row and commits that removal. Undoing an
                 ' edit rejects every uncommitted change in the table.
                 List.ListBind.RemoveAt(JS_ActionBar1.Position)

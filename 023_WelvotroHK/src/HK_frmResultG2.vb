@@ -451,7 +451,7 @@ Public Class HK_frmResultG2
     Private Sub JS_ActionBar1_ClickUndo(ByVal Sender As System.Object, ByVal e As System.EventArgs) Handles JS_ActionBar1.ClickUndo
         Select Case iStatus
             Case 2 '' them
-                If List.ListCount < 1 Then
+                If List.ListCount < 2 Then
                     iStatus = 0
                 Else
                     iStatus = 1
