@@ -72,10 +72,9 @@ Public Class HK_clsIndex4
         ' were added.
         udColumn = ListSet.Tables(0).Columns.Item("Index4ID")
         dColumn = ListSet.Tables(1).Columns.Item("Index4ID")
-        ' Adding the relation also puts a unique constraint on ListData.Index4ID and a foreign key
-        ' on DetailData.Index4ID, so every detail row read above must match a loaded indicator row
-        ' or this call throws.
-        ListSet.Relations.Add("Detail", udColumn, dColumn)
+        ' The relation takes no constraints, so value rows of indicators that the filter leaves out
+        ' stay without a parent row.
+        ListSet.Relations.Add("Detail", udColumn, dColumn, False)
     End Sub
 
     ''' <summary>
