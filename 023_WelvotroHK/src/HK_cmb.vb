@@ -94,7 +94,7 @@ Public Class HKcmbClass
     End Sub
 
     Private Sub ShowFind()
-        Dim frm As New AP_frmPrintList
+        Using frm As New AP_frmPrintList
         With frm
             .Listed.IsMultiSelect = False
             .Listed.ListID = MenuID
@@ -112,6 +112,7 @@ Public Class HKcmbClass
                 End If
             End If
         End With
+        End Using
     End Sub
 
     Private Sub ShowAdd()
@@ -126,7 +127,7 @@ Public Class HKcmbClass
                 Exit Sub
             End If
         End With
-        Dim frm As New HK_frmIndex1
+        Using frm As New HK_frmIndex1
         With frm
             .MenuAllow = Allow
             If .ShowDialog = DialogResult.OK Then
@@ -142,6 +143,7 @@ Public Class HKcmbClass
                 End If
             End If
         End With
+        End Using
 
     End Sub
 
@@ -232,7 +234,7 @@ Public Class HKcmbIndex1
     End Sub
 
     Private Sub ShowFind()
-        Dim frm As New AP_frmPrintList
+        Using frm As New AP_frmPrintList
         With frm
             .Listed.IsMultiSelect = False
             .Listed.ListID = MenuID
@@ -249,6 +251,7 @@ Public Class HKcmbIndex1
                 End If
             End If
         End With
+        End Using
     End Sub
 
     Private Sub ShowAdd()
@@ -262,7 +265,7 @@ Public Class HKcmbIndex1
                 Exit Sub
             End If
         End With
-        Dim frm As New HK_frmIndex1
+        Using frm As New HK_frmIndex1
         With frm
             .MenuAllow = Allow
             If .ShowDialog = DialogResult.OK Then
@@ -278,6 +281,7 @@ Public Class HKcmbIndex1
                 End If
             End If
         End With
+        End Using
 
     End Sub
 
@@ -368,7 +372,7 @@ Public Class HKcmbIndex2
     End Sub
 
     Private Sub ShowFind()
-        Dim frm As New AP_frmPrintList
+        Using frm As New AP_frmPrintList
         With frm
             .Listed.IsMultiSelect = False
             .Listed.ListID = MenuID
@@ -385,6 +389,7 @@ Public Class HKcmbIndex2
                 End If
             End If
         End With
+        End Using
     End Sub
 
     Private Sub ShowAdd()
@@ -398,7 +403,7 @@ Public Class HKcmbIndex2
                 Exit Sub
             End If
         End With
-        Dim frm As New HK_frmIndex2
+        Using frm As New HK_frmIndex2
         With frm
             .MenuAllow = Allow
             If .ShowDialog = DialogResult.OK Then
@@ -414,6 +419,7 @@ Public Class HKcmbIndex2
                 End If
             End If
         End With
+        End Using
 
     End Sub
 
@@ -504,7 +510,7 @@ Public Class HKcmbIndex3
     End Sub
 
     Private Sub ShowFind()
-        Dim frm As New AP_frmPrintList
+        Using frm As New AP_frmPrintList
         With frm
             .Listed.IsMultiSelect = False
             .Listed.ListID = MenuID
@@ -521,6 +527,7 @@ Public Class HKcmbIndex3
                 End If
             End If
         End With
+        End Using
     End Sub
 
     Private Sub ShowAdd()
@@ -534,7 +541,7 @@ Public Class HKcmbIndex3
                 Exit Sub
             End If
         End With
-        Dim frm As New HK_frmIndex3
+        Using frm As New HK_frmIndex3
         With frm
             .MenuAllow = Allow
             If .ShowDialog = DialogResult.OK Then
@@ -550,6 +557,7 @@ Public Class HKcmbIndex3
                 End If
             End If
         End With
+        End Using
 
     End Sub
 

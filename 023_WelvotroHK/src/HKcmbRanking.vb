@@ -70,7 +70,7 @@ Public Class HKcmbRanking
     End Sub
 
     Private Sub ShowFind()
-        Dim f As New AP.AP_frmPrintList
+        Using f As New AP.AP_frmPrintList
         With f
             .Listed.IsMultiSelect = False
             .Listed.ListID = MenuID
@@ -83,6 +83,7 @@ Public Class HKcmbRanking
                 If ComboX Is Nothing Then Combo.Text = .EntryID Else ComboX.EditValue = .EntryID
             End If
         End With
+        End Using
     End Sub
 
     Private Sub ShowAdd()
@@ -94,7 +95,7 @@ Public Class HKcmbRanking
             .AllowLoad()
             ' The method exits silently when the user lacks run rights.
             If Not .IsRun Then Exit Sub
-            Dim f As New HK_frmIndex4
+            Using f As New HK_frmIndex4
             With f
                 .MenuAllow = MenuAllow
                 If .ShowDialog = DialogResult.OK Then
@@ -103,6 +104,7 @@ Public Class HKcmbRanking
                     If ComboX Is Nothing Then Combo.Text = .MenuAllow.EntryID Else ComboX.EditValue = .MenuAllow.EntryID
                 End If
             End With
+            End Using
         End With
     End Sub
 
