@@ -280,6 +280,7 @@ Public Class HK_frmResultG1
                     row.EndEdit()
                     dgvIndex.SetFocusedValue(row("ValueID"))
                 End If
+                .Dispose()
             End With
         End If
     End Sub

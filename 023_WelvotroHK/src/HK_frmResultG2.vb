@@ -330,6 +330,7 @@ Public Class HK_frmResultG2
 
 
                 End If
+                .Dispose()
             End With
         End If
     End Sub
