@@ -33,7 +33,7 @@ Public Class HK_clsIndex2
         Return row
     End Function
     Public Function ListCopy() As DataRow
-        Dim row = JS_CopyRow(ListData, ListBind.Position)
+        Dim row = JS_CopyRow(ListData, ListPosition)
         ' A copied row always starts unlocked, whatever the source row had.
         row("IsLocked") = 0
         ' The copy is made current, and ListRead then refreshes the bound controls from it.
@@ -185,7 +185,7 @@ Public Class HK_clsIndex1
         Return row
     End Function
     Public Function ListCopy() As DataRow
-        Dim row = JS_CopyRow(ListData, ListBind.Position)
+        Dim row = JS_CopyRow(ListData, ListPosition)
         row("IsLocked") = 0
         ListBind.MoveLast()
         ListRead()

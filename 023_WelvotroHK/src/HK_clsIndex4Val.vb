@@ -34,7 +34,7 @@ Public Class HK_clsIndex4Val
     End Function
 
     Public Function ListCopy() As DataRow
-        Dim dr As DataRow = JS_CopyRow(ListData, ListBind.Position)
+        Dim dr As DataRow = JS_CopyRow(ListData, ListPosition)
         With dr
             ' The copy always starts unlocked, whatever the source row held.
             .Item("IsLocked") = 0

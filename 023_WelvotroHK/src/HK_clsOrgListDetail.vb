@@ -108,7 +108,7 @@ Public Class HK_clsIndex4
     Public Function ListCopy() As DataRow
         Dim Row As DataRow
 
-        Row = JS_CopyRow(ListData, ListBind.Position)
+        Row = JS_CopyRow(ListData, ListPosition)
         ' The copy always starts unlocked, whatever the source row held.
         Row.Item("IsLocked") = 0 '确认复制后记录未锁定
         ' The position moves to the last row, where the copy is expected to be. ListRead then
@@ -364,7 +364,7 @@ Public Class HK_clsIndex3
     Public Function ListCopy() As DataRow
         Dim Row As DataRow
 
-        Row = JS_CopyRow(ListData, ListBind.Position)
+        Row = JS_CopyRow(ListData, ListPosition)
         Row.Item("IsLocked") = 0 '确认复制后记录未锁定
         ListBind.MoveLast()
         ListRead()

@@ -35,7 +35,7 @@ Public Class HK_clsRanList
     '复制
     Public Function ListCopy() As DataRow
         ' MoveLast selects the last row, which is where ListAdd also places new rows.
-        Dim row As DataRow = JS_CopyRow(Me.ListData, ListBind.Position)
+        Dim row As DataRow = JS_CopyRow(Me.ListData, ListPosition)
         ListBind.MoveLast()
         Return row
     End Function
