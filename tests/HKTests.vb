@@ -159,6 +159,32 @@ Public Class HKTests
         Assert.Equal("HKT9 Năng suất M T SUM N T", String.Join(" ", {"txtIndex4ID", "txtIndex4Name1", "cmbPeriodic", "cmbTrend", "cmbMultiRule", "cmbValueRule", "cmbScoreRule"}.Select(Function(n) Session.Find(Of Control)(screen, n).Text)))
     End Sub
 
+    ' HKI4 found by one code from its find bar: the list loads although another indicator, left out, has values.
+    <Fact>
+    Public Sub Index4_FindsOneIndicatorWhileAnotherHasValues()
+        Rows()
+        Exec("DELETE FROM HK_tblIndex4Val") : Exec("INSERT INTO HK_tblIndex4Val (ValueID, ValueName1, Index4ID) VALUES ('HKTV', 'Đủ', 'HKT2')")
+        Dim screen = Session.Open("HKI4")
+        Dim bar = Session.Find(Of JS_FindBar)(screen, "JS_FindBar1")
+        Dim cond = Session.Find(Of GridView)(bar, "dgvList")
+        cond.SetRowCellValue(Enumerable.Range(0, cond.RowCount).Single(Function(i) CStr(cond.GetRowCellValue(i, "DataFind")) = "I4.Index4ID"), "DataValue", "HKT1")
+        Session.Press(bar, "btnFind")
+        Dim grid = Session.Find(Of GridView)(screen, "dgvList")
+        Assert.Equal({"HKT1"}, Enumerable.Range(0, grid.RowCount).Select(Function(i) CStr(grid.GetRowCellValue(i, "Index4ID"))).ToArray())
+    End Sub
+
+    ' HKI1 on an empty list: undoing the first added row goes back to the empty state, with no row to edit or delete.
+    <Fact>
+    Public Sub Index1_UndoOfTheOnlyAddedRowLeavesTheListEmpty()
+        Exec("DELETE FROM HK_tblIndex1")
+        Dim screen = Session.Open("HKI1")
+        Session.Press(screen, "btnAdd")
+        Using Session.Answer(DialogResult.Yes)
+            Session.Press(screen, "btnUndo")
+        End Using
+        Assert.Equal(0, CType(screen, JS_Form).iStatus)
+    End Sub
+
     ' HKX1: the staff of the period's goal sheets that carry the indicator come up, take their values and keep them on reopen.
     <Fact>
     Public Sub Collect_SavesEachStaffMembersValueOfTheIndicatorAndReopensIt()
