@@ -47,7 +47,6 @@ Public Class FR_frmPivotList
 
         Dim ID As String = ""
         Dim FileName As String = ""
-        Dim WaitShown As Boolean = False
 
         Try
 
@@ -57,7 +56,6 @@ Public Class FR_frmPivotList
 
                     Dim ObjRow As DataRow
                     JS_Funs.JS_WaitFormShow()
-                    WaitShown = True
 
                     If dgvList.GetSelectedRows.Count > 0 Then
 
@@ -74,7 +72,6 @@ Public Class FR_frmPivotList
                     End If
 
                     JS_Funs.JS_WaitFormClose()
-                    WaitShown = False
 
                 End If
             End With
@@ -82,15 +79,13 @@ Public Class FR_frmPivotList
             If ID <> "" Then Pivot.PivotOpen(ID)
 
         Catch ex As Exception
-            If WaitShown Then JS_Funs.JS_WaitFormClose()
+            JS_Funs.JS_WaitFormClose()
             JS_Funs.JS_MsgBox(ex.Message.ToString, vbYesNo, 1, 1)
         End Try
 
     End Sub
 
     Public Sub Upload()
-
-        Dim WaitShown As Boolean = False
 
         Try
 
@@ -106,7 +101,6 @@ Public Class FR_frmPivotList
 
                 If OpenFileDialog.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
                     JS_Funs.JS_WaitFormShow()
-                    WaitShown = True
                     ' Every chosen file is uploaded first, and the list is then reloaded only
                     ' once.
                     For Each FileName As String In OpenFileDialog.FileNames
@@ -115,13 +109,12 @@ Public Class FR_frmPivotList
 
                     dgcList.DataSource = .GetFileList
                     JS_Funs.JS_WaitFormClose()
-                    WaitShown = False
                 End If
 
             End With
 
         Catch ex As Exception
-            If WaitShown Then JS_Funs.JS_WaitFormClose()
+            JS_Funs.JS_WaitFormClose()
             JS_Funs.JS_MsgBox(ex.Message.ToString, vbYesNo, 1, 1)
         End Try
 
