@@ -46,7 +46,6 @@ Public Class GA_rptInvOut
 
 
     Private Property DataList As New DataTable
-    Private PrintDone As Boolean
     Private Sub JS_PrintBar1_ClickGrid(sender As Object, e As EventArgs) Handles JS_PrintBar1.ClickGrid
         GridView()
         Print(2)
@@ -77,7 +76,6 @@ Public Class GA_rptInvOut
 
 #Region "BC ke hoa don"
     Private Sub Print(_iReturn As Byte)
-        PrintDone = False
         ' If either selector's DataSave returns False, the run stops before ParaFR is changed.
         If AP_Branch1.DataSave = False Then Exit Sub
         If AP_AcctListed1.DataSave = False Then Exit Sub
@@ -99,7 +97,6 @@ Public Class GA_rptInvOut
         End With
 
         If RunSP() = False Then Exit Sub
-        PrintDone = True
 
         Select Case _iReturn
             Case 2
@@ -165,8 +162,9 @@ Public Class GA_rptInvOut
         ' Print(0) reruns the stored procedure, which refills the [z<OutputName>_GA_tmpInvOut2]
         ' table that this export reads, so it must come before Export. The value 0 opens no
         ' view.
+        DataList = Nothing
         Print(0)
-        If PrintDone = False Then GoTo L0
+        If DataList Is Nothing Then GoTo L0
         With New HTKK33X
             .SQL = "SELECT GroupID, 1 AS iRank, '' AS InvForm, InvSeri, InvNo, InvDate, InvName, InvCode, InvRemark, BaseAmtBefVat, VatPer, BaseAmtVat FROM [z" & JS_OutputName & "_GA_tmpInvOut2]"
             .IsOutput = True
