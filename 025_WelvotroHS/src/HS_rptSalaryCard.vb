@@ -15,6 +15,7 @@ Public Class HS_rptSalaryCard
 
     End Sub
     Private Property DataDetail As New DataTable
+    Private Property IsPrintOK As Boolean
     Public Property ParaFR As New Libs.JS_ParaFR
 
     Private Property PrintFR As New FR.FR_clsPrint
@@ -141,6 +142,7 @@ Public Class HS_rptSalaryCard
     Private Sub Print(ByVal _iReturn As Byte)
         ' Each filter must save successfully, in this order, or nothing is run and ParaFR keeps
         ' its previous values.
+        IsPrintOK = False
         If Not AP_BranchList.DataSave() Then Exit Sub
         If Not AP_DepartmentList.DataSave() Then Exit Sub
         If Not AP_EmpList.DataSave() Then Exit Sub
@@ -179,6 +181,7 @@ Public Class HS_rptSalaryCard
         DataDetail = New DataTable
 
         If Not RunSP() Then Exit Sub
+        IsPrintOK = True
         Select Case _iReturn
             Case 2
                 dgcGrid.DataSource = DataDetail
@@ -201,7 +204,7 @@ Public Class HS_rptSalaryCard
         End Select
     End Sub
     Public Function RunSP() As Boolean
-        ' Any exception is swallowed and reported only as False. A Nothing result is also treated
+        ' Any exception is shown to the user and reported as False. A Nothing result is also treated
         ' as failure.
         RunSP = False
         Try
@@ -224,7 +227,7 @@ Public Class HS_rptSalaryCard
                 RunSP = True
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 
@@ -279,6 +282,7 @@ Public Class HS_rptSalaryCard
         ' This sets ParaFR (period, filters, IsReturn = False) and runs the procedure. SendMail
         ' relies on ParaFR.PeriodID set here.
         Print(3)
+        If Not IsPrintOK Then Exit Sub
         Dim tbData As New DataTable
         Try
             With Libs.JS_Common.JS_SVR
@@ -298,10 +302,14 @@ Public Class HS_rptSalaryCard
             If tbData Is Nothing Then Exit Sub
             If tbData.Rows.Count <= 0 Then Exit Sub
             Libs.JS_Funs.JS_WaitFormShow()
-            ' An exception from one row ends the loop. Later rows are not sent and the alert is
-            ' skipped. A False return from SendMail does not stop the loop.
+            ' An exception from one row is shown and the loop goes on with the later rows.
+            ' A False return from SendMail does not stop the loop.
             For Each myrow As DataRow In tbData.Rows
-                SendMail(myrow)
+                Try
+                    SendMail(myrow)
+                Catch ex As Exception
+                    MessageBox.Show(ex.Message)
+                End Try
             Next
             Libs.JS_Funs.JS_ShowAlert(Me, "Đã gửi Email phiếu thanh toán lương thành công.", "Thông báo . . .")
         Catch ex As Exception
