@@ -156,7 +156,7 @@ Public Class HS_rptSalaryItem
         End Select
     End Sub
     Public Function RunSP() As Boolean
-        ' Any exception leaves the result False, and Print then exits without showing anything.
+        ' Any exception shows its message and leaves the result False, and Print then exits without showing the report.
         RunSP = False
         Try
             With JS_Common.JS_SVR
@@ -181,7 +181,7 @@ Public Class HS_rptSalaryItem
             ' True whenever a table came back, even one with no rows.
             If Not DataDetail Is Nothing Then RunSP = True
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 #End Region
