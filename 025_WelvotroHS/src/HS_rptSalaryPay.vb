@@ -136,7 +136,7 @@ Public Class HS_rptSalaryPay : Inherits Libs.JS_Form
 
     End Sub
     ''' <summary>
-    ''' Any exception is swallowed and returns False. True means only that a table came back, even
+    ''' Any exception is shown to the user and returns False. True means only that a table came back, even
     ''' if it is empty.
     ''' </summary>
     Public Function RunSP() As Boolean
@@ -161,7 +161,7 @@ Public Class HS_rptSalaryPay : Inherits Libs.JS_Form
                 RunSP = True
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
     Private Sub Me_Load(ByVal sender As Object,
