@@ -171,8 +171,8 @@ Public Class HS_rptSalarySumM
     Private Property DataDetail As New DataTable
 
     ''' <summary>
-    ''' Returns True only when the procedure gave back a table. Any exception is swallowed and gives
-    ''' False. All parameters are read from ParaFR, so Print must fill it first.
+    ''' Returns True only when the procedure gave back a table. Any exception is shown to the user and
+    ''' gives False. All parameters are read from ParaFR, so Print must fill it first.
     ''' </summary>
     Public Function RunSP() As Boolean
         Dim ret As Boolean = False
@@ -195,7 +195,7 @@ Public Class HS_rptSalarySumM
             End With
             If Not DataDetail Is Nothing Then ret = True
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return ret
     End Function
