@@ -136,7 +136,7 @@ Public Class HS_rptSalaryTime
         End Select
     End Sub
     ''' <summary>
-    ''' Any exception is swallowed and gives False, so Print exits without a message.
+    ''' Any exception is shown to the user and gives False, so Print exits.
     ''' </summary>
     Function RunSP() As Boolean
         Dim _Rtn As Boolean = False
@@ -162,6 +162,7 @@ Public Class HS_rptSalaryTime
             If DataDetail IsNot Nothing Then _Rtn = True
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
         Return _Rtn
