@@ -165,6 +165,7 @@ Public Module HT_Menu
             ' ShowDialog blocks until the dialog closes, so the log entry below is written only
             ' afterwards.
             _frmDlg.ShowDialog(JS_MainForm)
+            _frmDlg.Dispose()
         End With
         Dim _ParaFR As New JS_ParaFR With {
                 .MenuID = _MenuAllow.MenuID,
