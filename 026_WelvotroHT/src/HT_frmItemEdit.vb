@@ -209,7 +209,7 @@ Public Class HT_frmItemEdit
 
     Private Sub ListLoad()
 
-        ' If the read fails, ListData keeps its previous rows and iStatus is set from those rows.
+        ' If the read fails, the error is shown and ListData is emptied, so iStatus becomes 0.
         Try
             With JS_Common.JS_SVR
                 .SqlCmdType = CommandType.StoredProcedure
@@ -222,6 +222,8 @@ Public Class HT_frmItemEdit
                 ListData = .ReturnDataTable
             End With
         Catch ex As Exception
+            ListData.Clear()
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         dgcList.DataSource = ListData
         JS_ActionBar1.DataSource = ListData
