@@ -166,8 +166,8 @@ Public Class HT_frmItemGroup1
 			.Layout()
 		End With
 		With dgvItem
-			.OptionsBehavior.AllowAddRows = False
-			.OptionsBehavior.AllowDeleteRows = False
+			.OptionsBehavior.AllowAddRows = DefaultBoolean.False
+			.OptionsBehavior.AllowDeleteRows = DefaultBoolean.False
 			.OptionsBehavior.EditingMode = GridEditingMode.Inplace
 			.OptionsBehavior.EditorShowMode = EditorShowMode.Default
 			.OptionsSelection.MultiSelect = True
@@ -294,7 +294,7 @@ Public Class HT_frmItemGroup1
 				Dim _SearchValueX = TryCast(dgvItem.Columns(e.Column.Name).ColumnEdit, JS_SearchX)
 				If _SearchValueX Is Nothing Then Exit Sub
 
-				Dim _DataValue As String = dgvItem.GetRowCellValue(e.RowHandle, e.Column.Name)
+				Dim _DataValue As String = JS_Funs.JS_IsNull(dgvItem.GetRowCellValue(e.RowHandle, e.Column.Name), "")
 				Dim _Row = _SearchValueX.GetRowByKeyValue(_DataValue)
 				If _Row Is Nothing Then Exit Sub
 				Select Case e.Column.Name
@@ -343,6 +343,15 @@ Public Class HT_frmItemGroup1
 			End If
 		End If
 		List.ItemNew()
+	End Sub
+
+	Private Sub ItemDelEmptyRows()
+		For i As Integer = List.ItemData.Rows.Count - 1 To 0 Step -1
+			Dim _Rows = List.ItemData.Rows(i)
+			If _Rows.RowState = DataRowState.Deleted Then Continue For
+			If JS_Funs.JS_IsNull(_Rows("SeriesID"), "").Equals("") AndAlso
+				JS_Funs.JS_IsNull(_Rows("ItemID"), "").Equals("") Then List.ItemData.Rows.Remove(_Rows)
+		Next
 	End Sub
 
 	Private Sub GridEmp()
@@ -675,8 +684,8 @@ Public Class HT_frmItemGroup1
 			.Listed.IsMultiSelect = True
 
 			If .ShowDialog = Windows.Forms.DialogResult.OK Then
-				' Rows with an empty SeriesID are removed before and after filling the new ones.
-				JS_Data.JS_DelRow(List.ItemData, "SeriesID", "", 4)
+				' Rows with neither SeriesID nor ItemID are removed before and after filling the new ones.
+				ItemDelEmptyRows()
 				For Each _Row As DataRow In .Listed.DataSaved.Rows
 					List.ItemNew()
 					' Row index is used as row handle. This holds only while sorting and filters
@@ -685,7 +694,7 @@ Public Class HT_frmItemGroup1
 					dgvItem.SetRowCellValue(List.ItemData.Rows.Count - 1, "SeriesID", _Row("PrintID"))
 				Next
 
-				JS_Data.JS_DelRow(List.ItemData, "SeriesID", "", 4)
+				ItemDelEmptyRows()
 			End If
 		End With
 
@@ -707,7 +716,7 @@ Public Class HT_frmItemGroup1
 					List.ItemNew()
 					dgvItem.SetRowCellValue(List.ItemData.Rows.Count - 1, "ItemID", _Listed(iList))
 				Next
-				JS_Data.JS_DelRow(List.ItemData, "ItemID", "", 4)
+				ItemDelEmptyRows()
 				tabDetail.SelectedTabPage = pageDetail
 			End If
 		End With
