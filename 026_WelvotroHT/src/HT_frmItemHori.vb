@@ -291,7 +291,7 @@ Public Class HT_frmItemHori
                         dgvDetail.Columns("ItemID").Visible = True
                     End If
                 End If
-                If .Item("UMID").Equals("") Then
+                If JS_IsNull(.Item("UMID"), "").Equals("") Then
                     .SetColumnError("UMID", "Ô (Cell) này bắt buộc nhập.")
                     dgvDetail.Columns("UMID").Visible = True
                 End If
@@ -300,7 +300,7 @@ Public Class HT_frmItemHori
                 ' contains it, or its SeriesID when no item is set. For example, CheckText "AB"
                 ' passes ItemID "AB-100". The error goes on StepID.
                 If Not row.Item("CheckText").Equals("") Then
-                    If row.Item("ItemID").Equals("") Then
+                    If JS_IsNull(row.Item("ItemID"), "").Equals("") Then
                         If Not row.Item("SeriesID").Contains(row.Item("CheckText")) Then
                             row.SetColumnError("StepID", "Ô (Cell) này nhập không đúng.")
 
