@@ -240,7 +240,7 @@ Public Class HT_frmItemVert
                 ' ItemID is empty, otherwise ItemID. For example, CheckText "AB" accepts ItemID
                 ' "XAB01". A mismatch is reported on StepID.
                 If Not oRow.Item("CheckText").Equals("") Then
-                    If oRow.Item("ItemID").Equals("") Then
+                    If JS_IsNull(oRow.Item("ItemID"), "").Equals("") Then
                         If Not oRow.Item("SeriesID").Contains(oRow.Item("CheckText")) Then
                             oRow.SetColumnError("StepID", "Ô (Cell) này nhập không đúng.")
                             dgvDetail.Columns("StepID").Visible = True
