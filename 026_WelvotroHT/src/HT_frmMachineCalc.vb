@@ -130,6 +130,7 @@ Public Class HT_frmMachineCalc
                 JS_Funs.JS_WaitFormClose()
             Else
                 JS_PrintBar1.Msg = String.Format("Xử lý công gặp lỗi ({0} phút).", DateDiff(DateInterval.Minute, Time1, Now))
+                JS_Funs.JS_WaitFormClose()
             End If
         End If
     End Sub
