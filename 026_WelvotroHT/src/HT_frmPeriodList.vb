@@ -102,7 +102,7 @@ Public Class HT_frmPeriodList
         ' Calc recomputes one of the six counts from cldDate1 and cldDate2 and writes it into the
         ' matching nudWorkDay editor. Any _iButton outside 1 to 6 changes nothing. The period
         ' length counts both ends, e.g. 1st to 31st gives 30 + 1 = 31 days.
-        Dim s As Byte = DateDiff(DateInterval.Day, cldDate1.DateTime, cldDate2.DateTime) + 1
+        Dim s As Long = DateDiff(DateInterval.Day, cldDate1.DateTime, cldDate2.DateTime) + 1
         Dim CouterHoliday As Decimal = 0
         'Duyet tu ngay bat ke cuoi cung
         Dim d As Date = cldDate1.DateTime
