@@ -527,7 +527,7 @@ Partial Class HT_frmShiftList
         Me.nudONhour.IsCanEdit = True
         Me.nudONhour.Location = New System.Drawing.Point(128, 76)
         Me.nudONhour.MaxValue = New Decimal(New Integer() {24, 0, 0, 0})
-        Me.nudONhour.MinValue = New Decimal(New Integer() {2, 0, 0, -2147483648})
+        Me.nudONhour.MinValue = New Decimal(New Integer() {1, 0, 0, -2147483648})
         Me.nudONhour.Name = "nudONhour"
         Me.nudONhour.Properties.AllowNullInput = DevExpress.Utils.DefaultBoolean.[False]
         Me.nudONhour.Properties.Appearance.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
