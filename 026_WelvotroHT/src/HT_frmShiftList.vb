@@ -217,14 +217,15 @@ Partial Public Class HT_frmShiftList
 
 
     ''' <summary>
-    ''' The end time is always placed on the day after the start time, with seconds dropped. For
+    ''' The end time is moved to the next day when it is not after the start time, with seconds dropped. For
     ''' example, 22:00 to 06:00 gives 480 minutes, or 8 hours. Equal times give 24 hours.
     ''' </summary>
     Private Sub btnON_Click(sender As Object, e As EventArgs) Handles btnON.Click
         Dim t1 = New DateTime(CInt(Today.Year), CInt(Today.Month), _
                             CInt(Today.Day), tmONTime1.Time.Hour, tmONTime1.Time.Minute, 0)
         Dim t2 = New DateTime(CInt(Today.Year), CInt(Today.Month), _
-                    CInt(Today.Day), tmONTime2.Time.Hour, tmONTime2.Time.Minute, 0).AddDays(1)
+                    CInt(Today.Day), tmONTime2.Time.Hour, tmONTime2.Time.Minute, 0)
+        If t2 <= t1 Then t2 = t2.AddDays(1)
 
         nudONhour.Value = DateDiff(DateInterval.Minute, t1, t2) / 60
     End Sub
