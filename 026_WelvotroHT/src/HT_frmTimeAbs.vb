@@ -360,6 +360,7 @@ Public Class HT_frmTimeAbs
         If Not e.Column.Name.StartsWith("WorkDate") Then Exit Sub
 
         Dim iRow As DataRow = dgvEmp.GetDataRow(e.RowHandle)
+        If Not IsDate(iRow("WorkDate")) Then Exit Sub
         ' DatePart with the default first day of the week returns 1 for Sunday, so Sunday rows are
         ' shaded.
         If DatePart(DateInterval.Weekday, CDate(iRow("WorkDate"))) = 1 Then
