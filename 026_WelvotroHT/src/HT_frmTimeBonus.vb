@@ -323,6 +323,7 @@ Public Class HT_frmTimeBonus
         If e.RowHandle < 0 Then Exit Sub
         If Not e.Column.Name.StartsWith("WorkDate") Then Exit Sub
         Dim dr As DataRow = dgvEmp.GetDataRow(e.RowHandle)
+        If dr Is Nothing OrElse Not IsDate(dr.Item("WorkDate")) Then Exit Sub
         ' With DatePart's default first day of week (Sunday), weekday 1 is Sunday. Those dates are
         ' shaded.
         If DatePart(DateInterval.Weekday, CDate(dr.Item("WorkDate"))) = 1 Then
@@ -546,6 +547,7 @@ Public Class HT_frmTimeBonus
                             .Receiver = ""
                             .ShowDialog()
                         End With
+                        frmSMS.Dispose()
                 End Select
             End If
         End With
@@ -670,6 +672,7 @@ Public Class HT_frmTimeBonus
                 Next
             End If
         End With
+        frm.Dispose()
         flpTools.Options.CloseOnOuterClick = True
     End Sub
 
