@@ -218,12 +218,12 @@ Public Class HT_frmTimeHori
         '<----- Kiểm tra trường bắt buộc nhập
         List.DetailData.AcceptChanges()
         For Each D As DataRow In List.DetailData.Rows
-            ' Only an empty string is flagged here; a DBNull cell does not equal "" and passes.
-            If D("ShiftID").Equals("") Then
+            ' An empty string or a DBNull cell is flagged here.
+            If IsDBNull(D("ShiftID")) OrElse D("ShiftID").Equals("") Then
                 D.SetColumnError("ShiftID", "Ô (Cell) này bắt buộc nhập.")
                 dgvDetail.Columns("ShiftID").Visible = True
             End If
-            If D("TimeID").Equals("") Then
+            If IsDBNull(D("TimeID")) OrElse D("TimeID").Equals("") Then
                 D.SetColumnError("TimeID", "Ô (Cell) này bắt buộc nhập.")
                 dgvDetail.Columns("TimeID").Visible = True
             End If
@@ -231,7 +231,7 @@ Public Class HT_frmTimeHori
             ' iShift above 1 marks a rest shift. Its TimeID may not be "SP", and every column
             ' whose name contains "Day" may not exceed ShiftHour. For example, ShiftHour 8 with
             ' Day05 = 9 flags Day05.
-            If D("iShift") > 1 Then '<---- Ca nghỉ
+            If Not IsDBNull(D("iShift")) AndAlso D("iShift") > 1 Then '<---- Ca nghỉ
                 If D("TimeID").Equals("SP") Then
                     D.SetColumnError("TimeID", "Ca nghỉ là chấm TG.")
                     dgvDetail.Columns("TimeID").Visible = True
@@ -265,7 +265,7 @@ Public Class HT_frmTimeHori
 
                 If slkShiftID Is Nothing Then Exit Sub
 
-                Dim ID As String = dgvDetail.GetRowCellValue(e.RowHandle, e.Column.Name)
+                Dim ID As String = Convert.ToString(dgvDetail.GetRowCellValue(e.RowHandle, e.Column.Name))
 
                 Dim Dr As Object = slkShiftID.GetRowByKeyValue(ID)
                 If Dr Is Nothing Then Exit Sub
