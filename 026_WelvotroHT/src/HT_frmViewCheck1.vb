@@ -96,6 +96,7 @@ Public Class HT_frmViewCheck1
             End If
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
 
@@ -119,6 +120,8 @@ Public Class HT_frmViewCheck1
             End If
 
         Catch ex As Exception
+            dgcDetail.DataSource = Nothing
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
 
