@@ -120,7 +120,9 @@ Public Class HT_rpt68TimeRule
             End With
             ' An empty table still counts as success.
             If DataRpt IsNot Nothing Then RunSP = True
-        Catch ex As Exception : End Try
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
     End Function
 
     Private Sub Me_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
