@@ -7,6 +7,7 @@ Public Class HT_rptTimeCard
     Private Property PrintFR As New FR.FR_clsPrint
     Private Property SMTP As New AP.AP_clsSMTP
     Public Property ParaFR As New JS_ParaFR
+    Private Property IsPrinted As Boolean
 
     Private Sub IniGrid()
         'Grid
@@ -52,6 +53,7 @@ Public Class HT_rptTimeCard
         ' A fresh table keeps old rows from showing if RunSP throws before it assigns a result.
         DataDetail = New DataTable
         If RunSP() = False Then Exit Sub
+        IsPrinted = True
         Select Case _iReturn
             Case 2
                 dgcGrid.DataSource = DataDetail
@@ -83,10 +85,10 @@ Public Class HT_rptTimeCard
                 .SqlParaAdd("@OutputName", JS_OutputName)
                 DataDetail = .ReturnDataTable()
             End With
-            ' Any exception is swallowed and the function returns False.
+            ' Any exception is reported and the function returns False.
             If Not DataDetail Is Nothing Then RunSP = True
         Catch ex As Exception
-
+            JS_Funs.JS_ShowAlert(Me, ex.Message, "Thông báo . . .")
         End Try
     End Function
 
@@ -169,7 +171,9 @@ Public Class HT_rptTimeCard
         If AP.Func.AP_ConfirmAlert() <> DialogResult.OK Then Exit Sub
         ' Mode 3 runs the stored procedure but shows nothing. It has to run before the query
         ' below, which reads that run's output table.
+        IsPrinted = False
         Call Print(3)
+        If IsPrinted = False Then Exit Sub
         Dim _DT As New DataTable
         Try
             With JS_Common.JS_SVR
@@ -181,6 +185,7 @@ Public Class HT_rptTimeCard
                 _DT = .ReturnDataTable
             End With
         Catch ex As Exception
+            JS_Funs.JS_ShowAlert(Me, ex.Message, "Thông báo . . .")
         End Try
         Try
             ' With no rows, it exits before the wait form opens, so no alert is shown.
@@ -189,11 +194,17 @@ Public Class HT_rptTimeCard
             JS_Funs.JS_WaitFormShow()
             ' Sender settings are loaded once, before the loop.
             SMTP.Sender.User_Get()
+            Dim iFail As Integer = 0
             For Each rowMail As DataRow In _DT.Rows
-                Call SendMail(rowMail)
+                If SendMail(rowMail) = False Then iFail += 1
             Next
-            JS_Funs.JS_ShowAlert(Me, "Đã gửi Email phiếu chấm công thành công.", "Thông báo . . .")
+            If iFail > 0 Then
+                JS_Funs.JS_ShowAlert(Me, "Không gửi được Email phiếu chấm công cho " & iFail & " nhân viên.", "Thông báo . . .")
+            Else
+                JS_Funs.JS_ShowAlert(Me, "Đã gửi Email phiếu chấm công thành công.", "Thông báo . . .")
+            End If
         Catch ex As Exception
+            JS_Funs.JS_ShowAlert(Me, ex.Message, "Thông báo . . .")
         Finally
             ' Runs in Finally so the wait form closes even if a send throws.
             JS_Funs.JS_WaitFormClose()
