@@ -97,8 +97,8 @@ Public Class HT_rptTimeSheet1
         End Select
     End Sub
     ''' <summary>
-    ''' Returns True only when the procedure gives back a table. Any exception yields False, and
-    ''' Print then stops without showing anything.
+    ''' Returns True only when the procedure gives back a table. Any exception is shown to the user
+    ''' and yields False, and Print then stops.
     ''' </summary>
     Public Function RunSP() As Boolean
         RunSP = False
@@ -125,6 +125,7 @@ Public Class HT_rptTimeSheet1
             If DataDetail Is Nothing Then Exit Function
             RunSP = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 
