@@ -19,8 +19,8 @@ Public Class HT_rptTimeSheet2
             ' WorkDayWD and WorkDayWN stay visible only when CZID equals "TDP".
             If AP_Shared.SetupAD.CZID.Equals("TDP") = True Then
             Else
-                .Columns("WorkDayWD").Visible = False
-                .Columns("WorkDayWN").Visible = False
+                If .Columns("WorkDayWD") IsNot Nothing Then .Columns("WorkDayWD").Visible = False
+                If .Columns("WorkDayWN") IsNot Nothing Then .Columns("WorkDayWN").Visible = False
             End If
             .HideBand()
         End With
@@ -100,8 +100,8 @@ Public Class HT_rptTimeSheet2
     End Sub
 
     ''' <summary>
-    ''' Returns True only when a table came back. Any exception is swallowed and yields False, so
-    ''' Print exits without a message.
+    ''' Returns True only when a table came back. Any exception is shown to the user and yields
+    ''' False, so Print exits.
     ''' </summary>
     Function RunSP() As Boolean
         Dim bReturn As Boolean = False
@@ -125,6 +125,7 @@ Public Class HT_rptTimeSheet2
             End With
             If DataFR IsNot Nothing Then bReturn = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
         Return bReturn
     End Function
