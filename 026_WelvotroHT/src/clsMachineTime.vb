@@ -227,8 +227,14 @@ Public Class HT_clsMachineTime1
 
         Dim cmdSvr As OleDb.OleDbDataAdapter = New OleDb.OleDbDataAdapter(cmdDb)
         Dim data As DataTable = New DataTable
-        conDb.Open()
-        cmdSvr.Fill(data)
+        Try
+            conDb.Open()
+            cmdSvr.Fill(data)
+        Finally
+            cmdSvr.Dispose()
+            cmdDb.Dispose()
+            conDb.Dispose()
+        End Try
         Return ScanSave(data)
     End Function
 
