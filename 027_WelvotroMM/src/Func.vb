@@ -141,7 +141,7 @@ Public Module Func
             Else
                 ' Above is checked only when not below: for 100 kg of product, a warning starts at
                 ' exactly 110 kg of material.
-                If qM >= qF * 1.1 Then
+                If qM >= qF * 1.1D Then
                     If JS_MsgBox(String.Format(msgB10P, UMstr, qF, qM), MsgBoxStyle.YesNo, JS_MsgImage.Warning, JS_MsgButton.Default) = System.Windows.Forms.DialogResult.Yes Then
                         Return False
                     End If
