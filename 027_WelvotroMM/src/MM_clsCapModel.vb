@@ -39,7 +39,7 @@ Public Class MM_clsCapModel
         End If
 
         With DataModel
-            ModelPosition = .Rows(Me.BindModel.Position)
+            ModelPosition = CType(Me.BindModel.Current, DataRowView).Row
 
             If ModelPosition.RowState = DataRowState.Deleted OrElse
                 ModelPosition.RowState = DataRowState.Detached Then
