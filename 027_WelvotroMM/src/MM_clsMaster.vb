@@ -434,7 +434,7 @@ Public Class MM_clsMaster
             ' are dropped rather than added.
             MasterRData.Merge(temp, True, MissingSchemaAction.Ignore)
         End With
-        JS_FixNull(MasterPData)
+        JS_FixNull(MasterRData)
     End Sub
     Public Sub ItemSM_Get()
         Dim temp As DataTable
