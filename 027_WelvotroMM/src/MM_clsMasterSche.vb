@@ -97,7 +97,7 @@ Public Class MM_clsMasterSche
             r = ScheData.NewRow
             Libs.JS_FixNull(r)
         Else
-            r = ScheData.Rows(ScheBind.Position)
+            r = CType(ScheBind.Current, DataRowView).Row
             ' AcceptChanges removes a deleted row, and the lookup repeats on whichever row then
             ' holds the position.
             If r.RowState = DataRowState.Deleted OrElse r.RowState = DataRowState.Detached Then
