@@ -226,7 +226,7 @@ Public Class MM_clsProduct
             .Item("DevMobile") = _oRow.Item("DevMobile")
 
             .Item("IsWrap") = _oRow.Item("IsWrap")
-            .Item("IsOT") = 0
+            .Item("IsOT") = IIf(Trans.TransID.Equals("OT"), 1, 0)
             .Item("iHadOV") = 0
             .Item("IsNoneVat") = 0
             .Item("IsNoneCost") = 0
