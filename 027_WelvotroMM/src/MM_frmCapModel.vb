@@ -98,10 +98,10 @@ Public Class MM_frmCapModel
                 .ClearErrors()
                 ' Every row is checked rather than stopping at the first error, so all bad cells
                 ' get marked in one pass.
-                If .Item("Cap1Mac1h") <= 0 Then
+                If IsDBNull(.Item("Cap1Mac1h")) OrElse .Item("Cap1Mac1h") <= 0 Then
                     .SetColumnError("Cap1Mac1h", "Ô (Cell) này bắt buộc nhập.")
                 End If
-                If .Item("ItemPlanID").Equals("") Then
+                If IsDBNull(.Item("ItemPlanID")) OrElse .Item("ItemPlanID").Equals("") Then
                     .SetColumnError("ItemPlanID", "Ô (Cell) này bắt buộc nhập.")
                 End If
                 '---
@@ -165,7 +165,7 @@ Public Class MM_frmCapModel
         End With
 
         'Nhập điều kiện lọc
-        Dim Form1 As New AP.AP_frmPrintList
+        Using Form1 As New AP.AP_frmPrintList
         With Form1
             .Listed = Filter
             ' Single select, so EntryID holds at most one model.
@@ -180,6 +180,7 @@ Public Class MM_frmCapModel
             End If
 
         End With
+        End Using
 
     End Sub
     Private Sub btnReload_Click(sender As Object, e As EventArgs) Handles btnReload.Click
@@ -216,7 +217,7 @@ Public Class MM_frmCapModel
                 If SearchX Is Nothing Then Exit Sub
 
                 '
-                Dim ItemPlanID As String = dgvDetail.GetRowCellValue(e.RowHandle, e.Column.Name)
+                Dim ItemPlanID As String = Convert.ToString(dgvDetail.GetRowCellValue(e.RowHandle, e.Column.Name))
                 Dim rItem As Object = SearchX.GetRowByKeyValue(ItemPlanID)
                 ' An ID not found in the lookup leaves name and unit unchanged.
                 If rItem Is Nothing Then Exit Sub
