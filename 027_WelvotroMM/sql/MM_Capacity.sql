@@ -132,10 +132,16 @@ BEGIN
      ORDER BY k.MacCateID, k.ItemPlanID;
 END //
 
-CREATE PROCEDURE MM_spCapacityCate_Save(IN MacCateID VARCHAR(50), IN ItemPlanID VARCHAR(50), IN PlanHourStd DECIMAL(18,4), IN PlanMonDay DECIMAL(18,4))
+-- One row of the grid (RowState Deleted: the row is removed).
+CREATE PROCEDURE MM_spCapacityCate_Save(IN MacCateID VARCHAR(50), IN ItemPlanID VARCHAR(50), IN PlanHourStd DECIMAL(18,4), IN PlanMonDay DECIMAL(18,4),
+    IN RowState VARCHAR(10))
 BEGIN
-    REPLACE INTO MM_tblCapacityCate (MacCateID, ItemPlanID, PlanHourStd, PlanMonDay)
-    VALUES (IFNULL(MacCateID, ''), IFNULL(ItemPlanID, ''), IFNULL(PlanHourStd, 0), IFNULL(PlanMonDay, 0));
+    IF IFNULL(RowState, '') = 'Deleted' THEN
+        DELETE k FROM MM_tblCapacityCate k WHERE k.MacCateID = IFNULL(MacCateID, '') AND k.ItemPlanID = IFNULL(ItemPlanID, '');
+    ELSE
+        REPLACE INTO MM_tblCapacityCate (MacCateID, ItemPlanID, PlanHourStd, PlanMonDay)
+        VALUES (IFNULL(MacCateID, ''), IFNULL(ItemPlanID, ''), IFNULL(PlanHourStd, 0), IFNULL(PlanMonDay, 0));
+    END IF;
 END //
 
 -- Each item group with its margins over the norm (0 where none is set).

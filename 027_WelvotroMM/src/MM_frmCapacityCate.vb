@@ -56,8 +56,9 @@ Public Class MM_frmCapacityCate
         '************************************
         For r As Integer = 0 To ListData.Rows.Count - 1
             If ListData.Rows(r).RowState = DataRowState.Deleted Then Continue For
-            ' After the check's AcceptChanges every row is Unchanged, so each remaining row
-            ' reaches TableSave marked Added.
+            ' Modified rows are accepted first, so each remaining row reaches TableSave marked
+            ' Added while deleted rows stay Deleted.
+            If ListData.Rows(r).RowState = DataRowState.Modified Then ListData.Rows(r).AcceptChanges()
             If ListData.Rows(r).RowState = DataRowState.Unchanged Then ListData.Rows(r).SetAdded()
             ListData.Rows(r).EndEdit()
         Next
@@ -77,12 +78,15 @@ Public Class MM_frmCapacityCate
     Private Function IsCheckDetail() As Boolean
         Dim ck As Boolean = True
         dgvList.ErrorReset()
-        ' Commits pending grid edits first: rows deleted in the grid leave the table here, and
-        ' every remaining row becomes Unchanged before checking.
-        ListData.AcceptChanges()
+        ' Commits pending grid edits first; rows deleted in the grid stay in the table as
+        ' Deleted so the save can remove them.
+        For Each row As DataRow In ListData.Rows
+            If row.RowState <> DataRowState.Deleted Then row.EndEdit()
+        Next
 
         With ListData
             For r As Integer = 0 To .Rows.Count - 1
+                If .Rows(r).RowState = DataRowState.Deleted Then Continue For
                 .Rows(r).ClearErrors()
                 ' Rows with no hourly rate are skipped, so unit and working-day rules apply only
                 ' once a rate is entered.
