@@ -121,7 +121,7 @@ Public Class MM_frmMachineScheV
                 End With
 
                 'Dời lịch
-                Dim MM_frm As New MM_frmMachineScheV1
+                Using MM_frm As New MM_frmMachineScheV1
                 With MM_frm
                     .MenuAllow = MenuAllow.Clone
                     .PlanDate1 = cldDate1.DateTime
@@ -131,8 +131,11 @@ Public Class MM_frmMachineScheV
                     ' grids as they were.
                     If .ShowDialog() <> DialogResult.OK Then Return
                     ucPage1.DataLoad()
+                    nudPlannedCap.Value = ucPage1.PlannedCap
+                    nudEmptyCap.Value = ucPage1.EmptyCap
                     ucPage2.DataLoad()
                 End With
+                End Using
         End Select
     End Sub
 End Class
