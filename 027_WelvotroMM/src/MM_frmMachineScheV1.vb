@@ -86,6 +86,7 @@ Public Class MM_frmMachineScheV1
                 .Msg = "Không thể dời lịch, vì 1 số lịch sau khi dời sẽ gây Trễ hạn giao hàng."
                 .Data = XTB
                 .ShowDialog()
+                .Dispose()
             End With
         End If
     End Sub
