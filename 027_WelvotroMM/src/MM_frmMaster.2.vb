@@ -193,8 +193,8 @@ F1:
         Dim r As DataRow = dgvItemR.GetDataRow(dgvItemR.FocusedRowHandle)
 
         If r Is Nothing Then Exit Sub
-        If Not r.Item("SODRowID").Equals("") Then Exit Sub
-        ' Rows without a SODRowID have item, colour and size locked. Rows with one returned above
+        If r.Item("SODRowID").Equals("") Then Exit Sub
+        ' Rows with a SODRowID have item, colour and size locked. Rows without one returned above
         ' and stay editable.
         Select Case dgvItemR.FocusedColumn.Name
             Case "ItemID", "ColorID", "SizeID"
