@@ -67,7 +67,7 @@ Partial Public Class MM_frmMaster
             ' Undoing an add removes the new row. The status falls back to 0 when the list is
             ' empty, otherwise to 1.
             Case 2
-                If List.ListCount < 1 Then
+                If List.ListCount <= 1 Then
                     iStatus = 0
                 Else
                     iStatus = 1
