@@ -379,7 +379,7 @@ Exit_BefSave:
         ' grid is empty, a row is always added.
         If dgvItemR.RowCount > 0 Then
             If dgvItemR.FocusedRowHandle < dgvItemR.RowCount - 1 Then Exit Sub
-            If JS_Funs.JS_IsNull(dgvItemR.GetRowCellValue(dgvItemR.FocusedRowHandle, "ItemID").Equals(""), "") Then Exit Sub
+            If JS_Funs.JS_IsNull(dgvItemR.GetRowCellValue(dgvItemR.FocusedRowHandle, "ItemID"), "").Equals("") Then Exit Sub
         End If
         Dim _Row As DataRow = List.ItemRNew()
     End Sub
