@@ -208,8 +208,8 @@ Public Class MM_frmMasterItem
     End Sub
 
     Private Sub dgvMP_CellValueChanged(sender As Object, e As CellValueChangedEventArgs) Handles dgvMP.CellValueChanged
-        ' Edits are ignored while iStatus is fAddnew or lower.
-        If iStatus <= MasterSts.fAddnew Then Exit Sub
+        ' Edits are ignored while iStatus is below fAddnew.
+        If iStatus < MasterSts.fAddnew Then Exit Sub
         Dim R As DataRow = dgvMP.GetDataRow(e.RowHandle)
         Select Case e.Column.Name
             Case "ItemID"
@@ -240,6 +240,7 @@ Public Class MM_frmMasterItem
                 dgvMP.UpdateSummary()
 L0:
                 CalcP.IsCalculating = False
+                If Err.Number <> 0 Then JS_ShowAlert(Me, Err.Description, "Thông báo . . .")
         End Select
     End Sub
 
