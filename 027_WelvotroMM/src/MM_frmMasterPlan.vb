@@ -301,6 +301,7 @@ Public Class MM_frmMasterPlan
         Plan.SessionID = JS_Funs.JS_NewID
         If Not Plan.TmpSave2 Then Exit Sub
         If Plan.PlanSave() = True Then
+            IsChanged = True
             iStatus = 1
             PlanLoad(0)
         End If
