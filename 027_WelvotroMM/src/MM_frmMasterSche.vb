@@ -229,7 +229,7 @@ Public Class MM_frmMasterSche
         Dim R As DataRow = dgbSche.GetDataRow(e.RowHandle)
         ' 3SX rows open the production plan, and the schedule reloads only on OK.
         If R("CodeID").Equals("3SX") Then
-            Dim F As New MM_frmMasterPlan
+            Using F As New MM_frmMasterPlan
             With F
                 .Frw = Frw
                 .MenuAllow = MenuAllow
@@ -237,8 +237,9 @@ Public Class MM_frmMasterSche
                 .Plan.GanttRow = Sche.SchePosition
                 If .ShowDialog(Me) = DialogResult.OK Then ScheLoad()
             End With
+            End Using
         Else
-            Dim F As New AP.AP_frmDevDate
+            Using F As New AP.AP_frmDevDate
             With F
                 .Date1Enable = False
                 .DevDate1 = CDate(R("PlanDate1"))
@@ -261,6 +262,7 @@ Public Class MM_frmMasterSche
                     If Sche.ScheSave Then ScheLoad()
                 End If
             End With
+            End Using
         End If
     End Sub
 End Class
