@@ -141,6 +141,7 @@ Public Class MM_frmMaterialCLR
 
     Private Sub JS_PrintBar1_ClickPivot(ByVal sender As Object, ByVal e As System.EventArgs) Handles JS_PrintBar1.ClickPivot
         ' The dialog returns OK only when the save succeeds; otherwise it stays open.
+        If Not BefSave() Then Return
         If Listed() Then Me.DialogResult = DialogResult.OK
     End Sub
 #End Region
