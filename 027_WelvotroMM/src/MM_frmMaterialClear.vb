@@ -216,6 +216,7 @@ Public Class MM_frmMaterialClear
                     cldDocumentDate.DateTime = CType(odrCheck.Item("NearDate"), Date)
                 End If
         End Select
+        List.DocumentDate = cldDocumentDate.DateTime
 
         ' Loading only needs the header and date checks, so it returns here.
         If iStep = 1 Then Return True
