@@ -36,7 +36,7 @@ Public Class MM_frmMoveM_Get
             .GridLayout()
         End With
 
-        With dgvList
+        With dgvItem
             .OptionsSelection.MultiSelect = False
             .OptionsSelection.ShowCheckBoxSelectorInColumnHeader = DevExpress.Utils.DefaultBoolean.True
             .OptionsSelection.MultiSelectMode = DevExpress.XtraGrid.Views.Grid.GridMultiSelectMode.CheckBoxRowSelect
