@@ -111,7 +111,7 @@ Partial Public Class MM_frmNorm
 
 #Region "DetailJ"
     Private Sub GridJ()
-        dgcItemS.Dock = DockStyle.Fill
+        dgcItemJ.Dock = DockStyle.Fill
         'Grid Layout
         Dim clsGridLayout As New JS_GridLayout()
         With clsGridLayout
