@@ -46,16 +46,19 @@ Partial Public Class MM_frmOrder
                 ' column is ignored, so one edit never starts a second calculation.
                 If QtyCalc.IsCalculating Then Exit Sub
                 QtyCalc.IsCalculating = True
-                ' This branch is reached both after a normal calculation and after an error, so
-                ' the flag is always cleared and the row is always marked changed. The early exit
+                ' The flag is cleared both after a normal calculation and after an error, but only
+                ' a completed calculation marks the row changed; an error is reported. The early exit
                 ' above leaves the flag alone because a calculation already in progress still owns
                 ' it.
                 QtyCalc.CalcQty(drF, e.Column.Name)
                 dgvItemF.UpdateSummary()
                 FItemAddRow()
-ErrLine:
                 QtyCalc.IsCalculating = False
                 List.IsChangeF = True
+                Exit Sub
+ErrLine:
+                QtyCalc.IsCalculating = False
+                XtraMessageBox.Show(Err.Description)
         End Select
     End Sub
     Private Sub dgvItemF_ButtonEditClick() Handles dgvItemF.ButtonEditClick
