@@ -266,6 +266,7 @@ Partial Public Class MM_frmOrder
             Next
 L0:
             JS_WaitFormClose()
+            If Err.Number <> 0 Then XtraMessageBox.Show(Err.Description)
         End If
         flpTools.Options.CloseOnOuterClick = True
     End Sub
@@ -437,7 +438,7 @@ L0:
                 ' row ID.
                 If iStatus > 1 Then
                     List.SessionID = JS_NewID()
-                    List.ItemFSave()
+                    If Not List.ItemFSave() Then Exit Sub
                     List.ItemFLoad(True)
                     With Frm
                         .TransID = "MO"
