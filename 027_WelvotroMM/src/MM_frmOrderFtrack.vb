@@ -62,10 +62,14 @@ Public Class MM_frmOrderFtrack
             .OptionText = AP_Branch1.TextSelected & AP_ObjListed1.TextSelected & AP_MOListed1.TextSelected & AP_StageList1.TextSelected & AP_ItemListed1.TextSelected
         End With
 
+        Dim _KeepDetail As DataTable = DataDetail
         DataDetail = New DataTable
 
         ' On failure the grid keeps its previous data source.
-        If Not RunSP() Then Exit Sub
+        If Not RunSP() Then
+            DataDetail = _KeepDetail
+            Exit Sub
+        End If
 
         Select Case _iReturn
             Case 2
@@ -83,10 +87,11 @@ Public Class MM_frmOrderFtrack
                 End If
             Case Else
                 FR.MenuFR.ReportShow(ParaFR)
+                DataDetail = _KeepDetail
         End Select
     End Sub
     ''' <summary>
-    ''' Exceptions are swallowed here. The result is True only when the procedure returned a table,
+    ''' Exceptions are shown to the user and not rethrown. The result is True only when the procedure returned a table,
     ''' so callers must treat False as "nothing loaded".
     ''' </summary>
     Public Function RunSP() As Boolean
@@ -112,6 +117,7 @@ Public Class MM_frmOrderFtrack
             End With
             If Not DataDetail Is Nothing Then RunSP = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
     End Function
     Public Function FeeSave() As Boolean
