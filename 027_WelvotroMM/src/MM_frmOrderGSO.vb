@@ -86,6 +86,7 @@ Public Class MM_frmOrderGSO
                 End If
             End If
         End With
+        frm.Dispose()
     End Sub
 
     Private Sub btnCalc_Click(sender As Object, e As EventArgs) Handles btnCalc.Click
