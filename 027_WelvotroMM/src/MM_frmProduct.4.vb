@@ -49,6 +49,7 @@ Partial Public Class MM_frmProduct
                 .UMID1 = CType(drH("UMID1"), String)
                 .UMID2 = CType(drH("UMID2"), String)
                 If .ShowDialog Then
+                    Me.Cursor = Cursors.Default
                     Dim _dr As DataRow = .SelectedRow
                     ' A dialog that closes without a selected row leaves LotID and LotNo
                     ' unchanged.
@@ -59,6 +60,7 @@ Partial Public Class MM_frmProduct
                     drH("LotNo") = _dr("LotNo")
                     dgvItemF.SetFocusedValue(_dr("LotNo"))
                 End If
+                Me.Cursor = Cursors.Default
             End With
         Else
             Dim Frm As New AP.AP_frmRemark
@@ -307,6 +309,7 @@ EndSub:
     Private Sub dgvItemS_ButtonEditClick() Handles dgvItemS.ButtonEditClick
         Dim drH As DataRow
         drH = CType(dgvItemS.GetDataRow(dgvItemS.FocusedRowHandle), DataRow)
+        If drH Is Nothing Then Return
 
         ' Lot lookup in the S grid uses the F-prefixed item, colour and size columns, the same as
         ' finished goods.
@@ -331,12 +334,14 @@ EndSub:
             .UMID1 = CType(drH("UMID1"), String)
             .UMID2 = CType(drH("UMID2"), String)
             If .ShowDialog Then
+                Me.Cursor = Cursors.Default
                 Dim _dr As DataRow = .SelectedRow
                 If _dr Is Nothing Then Return
                 drH("LotID") = _dr("LotID")
                 drH("LotNo") = _dr("LotNo")
                 dgvItemS.SetFocusedValue(_dr("LotNo"))
             End If
+            Me.Cursor = Cursors.Default
         End With
     End Sub
 
@@ -531,6 +536,7 @@ EndSub:
     Private Sub dgvItemM_ButtonEditClick() Handles dgvItemM.ButtonEditClick
         Dim drH As DataRow
         drH = CType(dgvItemM.GetDataRow(dgvItemM.FocusedRowHandle), DataRow)
+        If drH Is Nothing Then Return
 
         ' Material rows carry their item, colour and size in M-prefixed columns instead of the
         ' F-prefixed ones.
@@ -555,12 +561,14 @@ EndSub:
             .UMID1 = CType(drH("UMID1"), String)
             .UMID2 = CType(drH("UMID2"), String)
             If .ShowDialog Then
+                Me.Cursor = Cursors.Default
                 Dim _dr As DataRow = .SelectedRow
                 If _dr Is Nothing Then Return
                 drH("LotID") = _dr("LotID")
                 drH("LotNo") = _dr("LotNo")
                 dgvItemM.SetFocusedValue(_dr("LotNo"))
             End If
+            Me.Cursor = Cursors.Default
         End With
     End Sub
 
