@@ -426,10 +426,10 @@ L0:
             ' Undoing an add removes the unsaved row at the current position. Undoing an edit
             ' rejects every pending change in ListData.
             Case 2
-                iStatus = IIf(List.ListCount < 1, 0, 1)
-
                 List.ListBind.RemoveAt(JS_ActionBar1.Position)
                 List.ListData.AcceptChanges()
+
+                iStatus = IIf(List.ListCount < 1, 0, 1)
             Case 3
                 iStatus = 1
 
