@@ -226,8 +226,8 @@ Partial Public Class MM_frmProduct
         If e.KeyCode = Keys.Enter Then btnIRID_Click(btnIRID, New EventArgs)
     End Sub
     Private Sub MO_Load()
-        ' Any error jumps to L0, so the wait form always closes. The error is not reported here,
-        ' and the grids keep their previous binding.
+        ' Any error jumps to L0, so the wait form always closes. The error is then shown to the
+        ' user, and the grids keep their previous binding.
         On Error GoTo L0
         Libs.JS_Funs.JS_WaitFormShow()
         List.InfoMO_Get(txtMOID.Text)
@@ -244,7 +244,9 @@ Partial Public Class MM_frmProduct
         tabDetail.SelectedTabPage = pageF
 
 L0:
+        Dim ErrMsg As String = Err.Description
         Libs.JS_Funs.JS_WaitFormClose()
+        If ErrMsg <> "" Then MsgBox(ErrMsg, MsgBoxStyle.Critical, Text)
     End Sub
     Private Sub IR_Load()
         On Error GoTo L0
