@@ -113,7 +113,7 @@ Partial Public Class MM_frmRequire
             If .FocusedColumn.Name.Equals("LotNo") Then
                 Dim ItemID As String = dr.Item("FItemID")
                 If ItemID.Equals("") Then Exit Sub
-                Dim frm As New AP_frmLotBal
+                Using frm As New AP_frmLotBal
                 With frm
                     .List.BranchID = cmbBranchID.Text
                     .List.iData = 1
@@ -134,8 +134,9 @@ Partial Public Class MM_frmRequire
                         dgvItem.SetFocusedValue(dtSource.Item("LotNo"))
                     End If
                 End With
+                End Using
             Else
-                Dim frm As New AP_frmRemark
+                Using frm As New AP_frmRemark
                 With frm
                     .Remark = dr.Item(dgvItem.FocusedColumn.Name)
                     If .ShowDialog = Windows.Forms.DialogResult.OK Then
@@ -143,6 +144,7 @@ Partial Public Class MM_frmRequire
                         dr.Item(dgvItem.FocusedColumn.Name) = frm.Remark
                     End If
                 End With
+                End Using
             End If
         End With
     End Sub
@@ -326,10 +328,13 @@ Err_Qty:
         If iStatus <= 1 Then Exit Sub
         List.ItemData.AcceptChanges()
         QtyCalc.IsCalculating = True
-        For Each dr As DataRow In List.ItemData.Rows
-            QtyCalc.CalcQty(dr, "QtyUM1")
-        Next
-        QtyCalc.IsCalculating = False
+        Try
+            For Each dr As DataRow In List.ItemData.Rows
+                QtyCalc.CalcQty(dr, "QtyUM1")
+            Next
+        Finally
+            QtyCalc.IsCalculating = False
+        End Try
         dgvItem.UpdateSummary()
     End Sub
 
@@ -451,7 +456,7 @@ Err_Qty:
     Private Sub JS_ActionBar1_ClickUndo(ByVal Sender As System.Object, ByVal e As System.EventArgs) Handles JS_ActionBar1.ClickUndo
         Select Case iStatus
             Case 2
-                If List.ListCount >= 1 Then
+                If List.ListCount > 1 Then
                     iStatus = 1
                 Else
                     iStatus = 0
