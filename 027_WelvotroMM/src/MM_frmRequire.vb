@@ -373,7 +373,7 @@ Partial Public Class MM_frmRequire
         If dgvItem.RowCount <= 0 Then
         Else
             If dgvItem.FocusedRowHandle < dgvItem.RowCount - 1 Then Exit Sub
-            If JS_IsNull(dgvItem.GetRowCellValue(dgvItem.FocusedRowHandle, "FItemID").Equals(""), "") Then Exit Sub
+            If JS_IsNull(dgvItem.GetRowCellValue(dgvItem.FocusedRowHandle, "FItemID"), "").Equals("") Then Exit Sub
         End If
 
         Dim row As DataRow = List.ItemNew()
