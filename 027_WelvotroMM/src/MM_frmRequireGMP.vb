@@ -219,7 +219,7 @@ Public Class MM_frmRequireGMP
                 Return False
             End If
         Else
-            If Not dgvItem.GetSelectedRows.Count > 0 Then
+            If Not dgvItem.CheckSelection.SelectedRows.Count > 0 Then
                 JS_PrintBar1.Msg = "Anh/Chị phải chọn ít nhất 1 dòng."
                 Return False
             End If
