@@ -85,7 +85,7 @@ Public Class MM_frmRequireGSO
         End With
         dgcItem.DataSource = List.ItemData
         ' An empty StageID shows all stages.
-        If StageID.Equals("") Then Exit Sub
+        If String.IsNullOrEmpty(StageID) Then Exit Sub
         dgvItem.ActiveFilterCriteria = DevExpress.Data.Filtering.CriteriaOperator.Parse("[StageID] = ?", StageID)
     End Sub
 
