@@ -346,7 +346,7 @@ ExitSave:
                 ' Errors from an earlier save attempt are cleared, so only current problems are
                 ' shown.
                 .Rows(_R).ClearErrors()
-                If .Rows(_R)("StoreID").Equals("") Then
+                If JS_IsNull(.Rows(_R)("StoreID"), "").Equals("") Then
                     .Rows(_R).SetColumnError("StoreID", "Ô (Cell) này bắt buộc nhập.")
                     ' A hidden column is made visible so its error icon can be seen.
                     dgvItem.Columns("StoreID").Visible = True
@@ -435,7 +435,8 @@ ExitSave:
         ' The lot picker opens only for lot-tracked rows that already have an item.
         If Not _IsLotSeri Then Exit Sub
         If _ItemID.Equals("") Then Exit Sub
-        With New AP.AP_frmLotBal
+        Using _Frm As New AP.AP_frmLotBal
+        With _Frm
             With .List
                 .BranchID = cmbBranchID.Text
                 .iData = 1
@@ -457,6 +458,7 @@ ExitSave:
             _R.Item("LotNo") = _SRow("LotNo")
             dgvItem.SetFocusedValue(_SRow("LotNo"))
         End With
+        End Using
     End Sub
 
     Private Sub dgvItem_RowCopied(sender As Object, e As EventArgs) Handles dgvItem.RowCopied
