@@ -352,7 +352,7 @@ Partial Public Class MM_frmStatistic
             ' The status is chosen from ListCount before the added row at the current position is
             ' removed.
             Case 2
-                If List.ListCount >= 1 Then
+                If List.ListCount > 1 Then
                     iStatus = 1
                 Else
                     iStatus = 0
@@ -540,8 +540,8 @@ Partial Public Class MM_frmStatistic
             .Excel = MenuAllow.MenuID & ".xlsx"
         End With
         If frm.ShowDialog = DialogResult.OK Then
-            ' Any error jumps to L0, so the wait form is always closed; the error is not reported
-            ' here.
+            ' Any error jumps to L0, so the wait form is always closed; the error is then shown
+            ' to the user.
             On Error GoTo L0
             JS_WaitFormShow()
 
@@ -550,6 +550,7 @@ Partial Public Class MM_frmStatistic
 
 L0:
             JS_WaitFormClose()
+            If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation)
         End If
 
         flpTools.Options.CloseOnOuterClick = True
