@@ -150,7 +150,7 @@ Public Class MM_frmViewQuery1
             ' as it was.
             If Not IsNothing(ListData) Then RunSP = True
         Catch ex As Exception
-
+            JS_Funs.JS_ShowAlert(Me, ex.Message, "Thông báo . . .")
         End Try
     End Function
 
