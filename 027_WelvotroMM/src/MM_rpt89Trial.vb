@@ -85,8 +85,8 @@ Public Class MM_rpt89Trial : Inherits JS_Form
                 AP_MOListed1.TextSelected + AP_StageList1.TextSelected + AP_RootListed1.TextSelected + AP_ItemListed1.TextSelected + AP_Creator1.TextSelected
         End With
 
-        ' RunSP swallows every exception and returns False, so a failed query just ends here with
-        ' no message.
+        ' RunSP shows the message of any exception and returns False, so a failed query ends here
+        ' after that message.
         DataFR = New DataTable
         If Not RunSP() Then Return
         Select Case iReturn
@@ -152,6 +152,7 @@ Public Class MM_rpt89Trial : Inherits JS_Form
 
             If DataFR IsNot Nothing Then bResult = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return bResult
     End Function
