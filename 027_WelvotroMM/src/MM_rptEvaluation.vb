@@ -160,8 +160,8 @@ Public Class MM_rptEvaluation
     End Sub
 
     ''' <summary>
-    ''' Returns True only when the procedure hands back a table. Any exception is caught and gives
-    ''' False, so Print simply stops with nothing shown.
+    ''' Returns True only when the procedure hands back a table. Any exception is caught, shown to
+    ''' the user and gives False, so Print stops.
     ''' </summary>
     Function RunSP() As Boolean
         Dim bRes As Boolean = False
@@ -191,6 +191,7 @@ Public Class MM_rptEvaluation
             End With
             If DataDetail IsNot Nothing Then bRes = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return bRes
     End Function
