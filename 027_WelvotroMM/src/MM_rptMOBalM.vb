@@ -212,8 +212,8 @@ Public Class MM_rptMOBalM
     End Sub
 
     ''' <summary>
-    ''' Returns True only when ReturnDataTable gives a table. Any exception ends in False with no
-    ''' message, and Print then stops.
+    ''' Returns True only when ReturnDataTable gives a table. Any exception shows its message and
+    ''' ends in False, and Print then stops.
     ''' </summary>
     Public Function RunSP() As Boolean
         RunSP = False
@@ -243,6 +243,7 @@ Public Class MM_rptMOBalM
             End With
             If DataDetail IsNot Nothing Then RunSP = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 #End Region
@@ -363,7 +364,7 @@ Public Class MM_rptMOBalM
         With aMenuAllow
             ' SOID and MPID cells open the sales order or the plan. Any other cell opens the row's
             ' document by its TransID and MOID.
-            Select Case e.Column.Name
+            Select Case e.Column.FieldName
                 Case "SOID"
                     .MenuID = "SO"
                     .EntryID = dgbGrid.GetRowCellValue(e.RowHandle, "SOID")
