@@ -117,8 +117,8 @@ Public Class MM_rptMOListME
         End With
         '*************************************************************
         DataDetail = New DataTable
-        ' RunSP swallows every exception and returns False, so a failed call leaves DataDetail as
-        ' the empty table above and shows nothing.
+        ' RunSP shows any exception and returns False, so a failed call leaves DataDetail as
+        ' the empty table above and no report is shown.
         If Not RunSP() Then Exit Sub
         '-------------------------------------------------------------
         Select Case _iReturn
@@ -190,6 +190,7 @@ Public Class MM_rptMOListME
             ' True means a table came back, even one with zero rows.
             If DataDetail IsNot Nothing Then RunSP = True
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, Text)
         End Try
     End Function
 #End Region
