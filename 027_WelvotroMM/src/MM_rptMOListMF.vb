@@ -154,8 +154,8 @@ Public Class MM_rptMOListMF
 
 #Region "RunSP"
     ''' <summary>
-    ''' Returns True only when a table comes back. Any exception is swallowed and yields False, so
-    ''' Print simply stops.
+    ''' Returns True only when a table comes back. Any exception is shown to the user and yields
+    ''' False, so Print stops.
     ''' </summary>
     Function RunSP() As Boolean
         Dim bRunSQL As Boolean = False
@@ -189,6 +189,7 @@ Public Class MM_rptMOListMF
             If Not (DataDetail Is Nothing) Then bRunSQL = True
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return bRunSQL
     End Function
