@@ -139,8 +139,8 @@ Public Class MM_rptMOListMU : Inherits JS_Form
                         & AP_MaterialListed1.TextSelected _
                         & AP_Creator1.TextSelected
         End With
-        ' The old table is dropped before the query. If RunSP fails, the method exits without a
-        ' message and the grid keeps its earlier data source.
+        ' The old table is dropped before the query. If RunSP fails, the method exits and the
+        ' grid keeps its earlier data source.
         DataDetail = New DataTable
         If Not RunSP() Then Exit Sub
 
@@ -182,7 +182,7 @@ Public Class MM_rptMOListMU : Inherits JS_Form
 
     ''' <summary>
     ''' Runs the report procedure and stores its result in DataDetail. Any exception is caught and
-    ''' discarded, so callers see only False. True means a non-null table came back, even if it has
+    ''' its message is shown, and callers see only False. True means a non-null table came back, even if it has
     ''' no rows.
     ''' </summary>
     Public Function RunSP() As Boolean
@@ -222,6 +222,7 @@ Public Class MM_rptMOListMU : Inherits JS_Form
 
             If Not DataDetail Is Nothing Then bReturn = True
         Catch ex As Exception
+            XtraMessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return bReturn
     End Function
