@@ -6,7 +6,7 @@ Public Class MM_rptMOProgr : Inherits Libs.JS_Form
 #Region "Varriable"
 
     ''' <summary>
-    ''' This holds the last result set. The grid, the action bar and FeeSave all use this same
+    ''' This holds the last grid result set. The grid, the action bar and FeeSave all use this same
     ''' table.
     ''' </summary>
     Private Property ListData As New DataTable
@@ -138,8 +138,8 @@ Public Class MM_rptMOProgr : Inherits Libs.JS_Form
                 dgcDetail.DataSource = ListData
                 JS_ActionBar1.DataSource = ListData
             Case Else
-                ' Any value other than 2 opens the report viewer from ParaFR. ListData is loaded
-                ' but is not bound to the grid.
+                ' Any value other than 2 opens the report viewer from ParaFR. ListData keeps the
+                ' table that is bound to the grid.
                 FR.MenuFR.ReportShow(ParaFR)
         End Select
     End Sub
@@ -167,12 +167,13 @@ Public Class MM_rptMOProgr : Inherits Libs.JS_Form
                 .SqlParaAdd("@IsBranch", ParaFR.IsBranch)
                 .SqlParaAdd("@IsReturn", ParaFR.IsReturn)
                 .SqlParaAdd("@OutputName", Libs.JS_Common.JS_OutputName)
-                ListData = .ReturnDataTable
+                Dim dtResult As DataTable = .ReturnDataTable
+                If ParaFR.IsReturn AndAlso dtResult IsNot Nothing Then ListData = dtResult
+                RunSP = (dtResult IsNot Nothing)
             End With
 
             ' An exception leaves ListData as it was and returns False. A Nothing result also
-            ' returns False.
-            If ListData IsNot Nothing Then RunSP = True
+            ' returns False and leaves ListData as it was.
         Catch ex As Exception
         End Try
 
