@@ -193,7 +193,7 @@ Public Class MM_rptMOTrial
             End With
             If DataDetail IsNot Nothing Then RunSP = True
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 #End Region
