@@ -140,11 +140,11 @@ Public Class MM_rptMOTrialF
                 Me.dgbGrid.BestFitColumns()
                 tabGrid.SelectedTabPage = pageGrid
                 ' With rows, the filter panel auto-hides to give the grid room. With no rows, it
-                ' is hidden.
+                ' stays visible.
                 If dgbGrid.RowCount > 0 Then
                     DockPanel1.Visibility = DevExpress.XtraBars.Docking.DockVisibility.AutoHide
                 Else
-                    DockPanel1.Visibility = DevExpress.XtraBars.Docking.DockVisibility.Hidden
+                    DockPanel1.Visibility = DevExpress.XtraBars.Docking.DockVisibility.Visible
                 End If
             Case 3
                 Dim oPivot As New Welvotro.FR.FR_clsPivot
@@ -168,8 +168,8 @@ Public Class MM_rptMOTrialF
 
     End Sub
     ''' <summary>
-    ''' Returns True only when the procedure hands back a table. Any exception is swallowed and
-    ''' gives False, so Print stops without a message.
+    ''' Returns True only when the procedure hands back a table. Any exception is shown to the
+    ''' user and gives False, so Print stops.
     ''' </summary>
     Public Function RunSP() As Boolean
         Dim bRunSP As Boolean = False
@@ -200,6 +200,7 @@ Public Class MM_rptMOTrialF
 
             If DataDetail IsNot Nothing Then bRunSP = True
         Catch ex As Exception
+            XtraMessageBox.Show(ex.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return bRunSP
     End Function
