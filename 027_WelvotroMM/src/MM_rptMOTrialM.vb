@@ -209,8 +209,8 @@ Public Class MM_rptMOTrialM
     End Sub
 
     ''' <summary>
-    ''' Returns True only when a table came back. Any exception is swallowed and returns False, so
-    ''' Print stops without a message.
+    ''' Returns True only when a table came back. Any exception is shown in a message and returns
+    ''' False, so Print stops.
     ''' </summary>
     Public Function RunSP() As Boolean
         Dim bRunSQL As Boolean = False
@@ -245,7 +245,7 @@ Public Class MM_rptMOTrialM
 
             If DataDetail IsNot Nothing Then bRunSQL = True
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
         Return bRunSQL
