@@ -209,6 +209,7 @@ Public Class MM_rptMOclosed
             End With
             If DataDetail IsNot Nothing Then RunSP = True
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, Me.Text)
         End Try
     End Function
 
