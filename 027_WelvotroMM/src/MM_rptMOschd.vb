@@ -213,7 +213,7 @@ Public Class MM_rptMOschd
 
     End Sub
     Function RunSP() As Boolean
-        ' Any exception is swallowed and gives False. True only when a table came back.
+        ' Any exception is shown and gives False. True only when a table came back.
         RunSP = False
         Try
             With JS_SVR
@@ -240,6 +240,7 @@ Public Class MM_rptMOschd
             End With
             If DataDetail IsNot Nothing Then RunSP = True
         Catch ex As Exception
+            JS_ShowAlert(Me, ex.Message, "Thông báo . . .")
         End Try
     End Function
 #End Region
