@@ -207,8 +207,8 @@ Public Class MM_rptMPProgr
 
     ''' <summary>
     ''' Runs the stored procedure that fills the per-user output tables that Print and the pivot
-    ''' read afterwards. It returns True only when a table comes back. Any exception makes it return
-    ''' False, so the caller simply stops.
+    ''' read afterwards. It returns True only when a table comes back. Any exception is shown to the
+    ''' user and makes it return False, so the caller stops.
     ''' </summary>
     Function RunSP() As Boolean
         RunSP = False
@@ -238,7 +238,7 @@ Public Class MM_rptMPProgr
             If DataList Is Nothing Then Exit Function
             Return True
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
 
     End Function
@@ -267,7 +267,9 @@ Public Class MM_rptMPProgr
         dgcGrid.DataSource = MasterSet.Tables(0)
         dgcGrid.ForceInitialize()
 
-        dgcGrid.LevelTree.Nodes.Add("MPDetail", dgbGrid2)
+        If dgcGrid.LevelTree.Nodes("MPDetail") Is Nothing Then
+            dgcGrid.LevelTree.Nodes.Add("MPDetail", dgbGrid2)
+        End If
 
         dgbGrid1.ViewCaption = "Chi tiết"
 
