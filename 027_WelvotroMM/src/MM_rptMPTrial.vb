@@ -251,7 +251,7 @@ Public Class MM_rptMPTrial
             End With
             If Not IsNothing(DataList) Then Run = True
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical, Me.Text)
         End Try
         Return Run
     End Function
