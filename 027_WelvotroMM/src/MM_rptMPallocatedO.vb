@@ -190,6 +190,7 @@ Public Class MM_rptMPallocatedO
             End With
             If Not DataList Is Nothing Then bolRunSP = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return bolRunSP
     End Function
