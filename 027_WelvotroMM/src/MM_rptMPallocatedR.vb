@@ -156,8 +156,8 @@ Public Class MM_rptMPallocatedR
     End Sub
 
     ''' <summary>
-    ''' Returns False when the call throws or returns no table; the exception is swallowed without a
-    ''' message.
+    ''' Returns False when the call throws or returns no table; an exception is shown to the user in a
+    ''' message box.
     ''' </summary>
     Public Function RunSP() As Boolean
         RunSP = False
@@ -186,6 +186,7 @@ Public Class MM_rptMPallocatedR
             If DataList Is Nothing Then Exit Function
             RunSP = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Function
         End Try
     End Function
