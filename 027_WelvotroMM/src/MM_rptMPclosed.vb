@@ -166,8 +166,8 @@ Public Class MM_rptMPclosed
     End Sub
 
     ''' <summary>
-    ''' Returns True only when a table came back; any exception is swallowed and yields False with
-    ''' no message.
+    ''' Returns True only when a table came back; any exception is shown to the user and yields
+    ''' False.
     ''' </summary>
     Public Function RunSP() As Boolean
         RunSP = False
@@ -197,7 +197,7 @@ Public Class MM_rptMPclosed
                 RunSP = True
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 #End Region
