@@ -127,7 +127,7 @@ Public Class MM_rptMPplan
                 Return True
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical, Me.Text)
         End Try
 
     End Function
