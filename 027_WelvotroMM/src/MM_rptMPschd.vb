@@ -205,7 +205,7 @@ Public Class MM_rptMPschd
     End Sub
 
     ''' <summary>
-    ''' Returns False on any exception, which is swallowed here, or when no table comes back.
+    ''' Returns False on any exception, which is shown to the user here, or when no table comes back.
     ''' </summary>
     Public Function RunSP() As Boolean
         Dim bOK As Boolean = False
@@ -232,6 +232,7 @@ Public Class MM_rptMPschd
 
             If DataList IsNot Nothing Then bOK = True
         Catch ex As Exception
+            JS_ShowAlert(Me, ex.Message, "Thông báo . . .")
 
         End Try
 
