@@ -192,10 +192,11 @@ Public Class MM_rptMRlogs
                 .SqlParaAdd("@OutputName", JS_OutputName)
                 DataDetail = .ReturnDataTable()
             End With
-            ' Any exception, or a Nothing result, leaves RunSP False and Print stops without
-            ' showing anything.
+            ' Any exception, or a Nothing result, leaves RunSP False and Print stops. An exception
+            ' is shown to the user first.
             If DataDetail IsNot Nothing Then RunSP = True
         Catch ex As Exception
+            XtraMessageBox.Show(ex.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 #End Region
