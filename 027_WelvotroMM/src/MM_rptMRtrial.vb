@@ -168,8 +168,8 @@ Public Class MM_rptMRtrial
 
     Public Function RunSP() As Boolean
         Dim IsResult As Boolean = False
-        ' Any exception is swallowed here and the function returns False, so callers stop silently
-        ' and get no error message.
+        ' Any exception is shown in a message box here and the function returns False, so callers
+        ' stop.
         Try
             With JS_SVR
                 .SqlCmdType = CommandType.StoredProcedure
@@ -204,7 +204,7 @@ Public Class MM_rptMRtrial
             ' before this line, gives False.
             If Not (DataDetail Is Nothing) Then IsResult = True
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
 
         Return IsResult
@@ -320,7 +320,7 @@ Public Class MM_rptMRtrial
         Print(3)
     End Sub
 
-    Private Sub dgvGrid_RowCellClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraGrid.Views.Grid.RowCellClickEventArgs)
+    Private Sub dgvGrid_RowCellClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraGrid.Views.Grid.RowCellClickEventArgs) Handles dgbGrid.RowCellClick
         Dim MenuL As Libs.JS_MenuAllow
         If e.Clicks > 1 Then
             If e.RowHandle >= 0 Then
