@@ -126,7 +126,7 @@ Public Class MM_rptManuTrial
         End With
 
         DataDetail = New DataTable
-        ' RunSP swallows every exception and returns False, so a failed call ends here silently
+        ' RunSP shows any exception to the user and returns False, so a failed call ends here
         ' and the previous grid contents stay on screen.
         If RunSP() = False Then Exit Sub
 
@@ -200,7 +200,7 @@ Public Class MM_rptManuTrial
             If DataDetail IsNot Nothing Then bReturn = True
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return bReturn
     End Function
