@@ -82,7 +82,7 @@ Public Class MM_rptMaterialM
         End With
         Dim Band8 As New JS_HeaderBand
         With Band8
-            .Caption = "Đơn hàng nhận"
+            .Caption = "Giao dịch"
             .VisibleIndex = 7
             .Columns.Add(dgbGrid.Columns("TransID"))
             .Columns.Add(dgbGrid.Columns("ObjectName1"))
