@@ -204,7 +204,7 @@ Public Class MM_rptMaterialU
 
     ''' <summary>
     ''' Runs the report procedure with the values already copied into ParaFR. Any exception is
-    ''' caught and gives False with no message; a Nothing table also gives False.
+    ''' caught, shown in a message and gives False; a Nothing table also gives False.
     ''' </summary>
     Public Function RunSP() As Boolean
         Dim bReturn As Boolean = False
@@ -238,7 +238,7 @@ Public Class MM_rptMaterialU
                 bReturn = True
             End If
         Catch ex As Exception
-
+            XtraMessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return bReturn
     End Function
