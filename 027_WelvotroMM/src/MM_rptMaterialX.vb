@@ -134,7 +134,7 @@ Public Class MM_rptMaterialX
 
         ' A fresh table per run keeps rows from an earlier run out of view if the procedure fails.
         DataDetail = New DataTable
-        ' When RunSP returns False, nothing is shown and no message is given.
+        ' When RunSP returns False, nothing is shown; an exception is reported inside RunSP.
         If Not RunSP() Then Exit Sub
 
         Select Case _iReturn
@@ -212,7 +212,7 @@ Public Class MM_rptMaterialX
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 
