@@ -174,7 +174,8 @@ Public Class MM_ucMachineScheB3
         Capacity = WorkDay * dgvStep3.Columns("DayMax").SummaryItem.SummaryValue
         ' With WorkDay 5 and DayMax totalling 200, Capacity is 1000; existing bookings of 300
         ' leave EmptyCap 700.
-        EmptyCap = Capacity - dgvPlanned.Columns("PlannedQty").SummaryItem.SummaryValue
+        Dim _PlannedSum As Object = PlanClone.Compute("Sum([" & dgvPlanned.Columns("PlannedQty").FieldName & "])", "")
+        EmptyCap = Capacity - If(IsDBNull(_PlannedSum), 0D, CDec(_PlannedSum))
 
     End Sub
 
@@ -256,9 +257,11 @@ Public Class MM_ucMachineScheB3
                 PlanData.Rows(_Num1)(_ColHeader) = _OverQty 'Cập nhật số lượng/ngày/máy vào cột cho từng ngày
                 PlanData.Rows(_Num1)("PlanQty") += _OverQty 'Cập nhật số lượng sẽ xếp vào cột tổng số lg đã xếp
 
-                PlanData.Rows(_Num1)("PlanDay") += 1 'Cập nhật số ngày đã xếp
-                If PlanData.Rows(_Num1)("PlanDay") = 1 Then PlanData.Rows(_Num1)("PlanDate1") = _Date 'Cập nhật ngày xếp đầu tiên
-                PlanData.Rows(_Num1)("PlanDate2") = _Date 'Cập nhật ngày xếp gần nhất
+                If _OverQty > 0 Then
+                    PlanData.Rows(_Num1)("PlanDay") += 1 'Cập nhật số ngày đã xếp
+                    If PlanData.Rows(_Num1)("PlanDay") = 1 Then PlanData.Rows(_Num1)("PlanDate1") = _Date 'Cập nhật ngày xếp đầu tiên
+                    PlanData.Rows(_Num1)("PlanDate2") = _Date 'Cập nhật ngày xếp gần nhất
+                End If
 
             End If
 
