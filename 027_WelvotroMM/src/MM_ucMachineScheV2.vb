@@ -142,7 +142,7 @@ Public Class MM_ucMachineScheV2
 
         dgcPlan.DataSource = PlanSet.Tables(0)
         dgcPlan.ForceInitialize()
-        dgcPlan.LevelTree.Nodes.Add("MacCateID", dgvPlan2)
+        If dgcPlan.LevelTree.Nodes("MacCateID") Is Nothing Then dgcPlan.LevelTree.Nodes.Add("MacCateID", dgvPlan2)
         dgvPlan2.ViewCaption = "Chi tiết mặt hàng"
         dgvPlan1.BestFitColumns()
         dgvPlan2.BestFitColumns()
