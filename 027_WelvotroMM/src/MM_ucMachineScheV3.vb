@@ -66,7 +66,7 @@ Public Class MM_ucMachineScheV3
 		If e.Clicks <= 1 Then Exit Sub
 
 		Dim tmpRow As DataRow = dgvItem.GetDataRow(e.RowHandle)
-		Dim frm As New MM_frmMachineScheB
+		Using frm As New MM_frmMachineScheB
 
 		With frm
 			.MenuAllow = MenuAllow
@@ -79,6 +79,7 @@ Public Class MM_ucMachineScheV3
 				RaiseEvent AfterSche()
 			End If
 		End With
+		End Using
 	End Sub
 #End Region
 
