@@ -190,7 +190,7 @@ Public Class MPP_Calc
             End With
         End If
         Select Case _Column
-            Case "QtyRQUM1", "QtyRQUM2", "QtyBAUM1", "QtyBAUM2", "QtyPRUM1", "QtyPRUM2", "QtyORUM1", "QtyORUM2"
+            Case "QtyRQUM1", "QtyRQUM2", "QtyBAUM1", "QtyBAUM2", "QtyPRUM1", "QtyPRUM2", "QtyMRUM1", "QtyMRUM2", "QtyORUM1", "QtyORUM2"
                 Call Me.CalcOR(_DataRow, "QtyORUM1")
             Case Else
                 Call Me.CalcOR(_DataRow, _Column)
