@@ -9,10 +9,11 @@ Public Class QC_Calc
     Public Sub CalcQty(_Row As DataRow, _Column As String) ' Qty
         ' Lets callers ignore column changes raised while the chain writes its own columns.
         IsCalculating = True
-
-        CalcER(_Row, _Column)
-
-        IsCalculating = False
+        Try
+            CalcER(_Row, _Column)
+        Finally
+            IsCalculating = False
+        End Try
     End Sub
 
     Private Sub CalcER(_Row As DataRow, _Column As String) ' QtyUM1ER 
