@@ -90,17 +90,18 @@ Public Module QC_Menu
                     Dim _fmName As String = atyItem.FullName
                     ' Type.GetType with a name that is not assembly-qualified searches only the
                     ' calling assembly and mscorlib.
-                    Dim _fmMain As JS_Form = TryCast(Activator.CreateInstance(System.Type.GetType(_fmName)), JS_Form)
+                    Using _fmMain As JS_Form = TryCast(Activator.CreateInstance(System.Type.GetType(_fmName)), JS_Form)
 
                     With _fmMain.Lang
                         .GetText(_fmMain)
-                        ' A failed delete or save stops the whole pass, and the current form is
-                        ' left unclosed.
+                        ' A failed delete or save stops the whole pass; the current form is
+                        ' still disposed.
                         If .LangDel = False Then Exit Sub
                         If .LangSave = False Then Exit Sub
                     End With
 
                     _fmMain.Close()
+                    End Using
                 Catch ex As Exception
 
                 End Try
