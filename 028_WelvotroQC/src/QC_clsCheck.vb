@@ -370,7 +370,7 @@ Public Class QC_clsCheck
                                      ItemID,
                                      ColorID,
                                      SizeID,
-                                     QtyUM1ER = Grouped.Sum(Function(x) CInt(x.QtyUM1ER))
+                                     QtyUM1ER = Grouped.Sum(Function(x) CDec(x.QtyUM1ER))
 
         'Load cac dong bi thieu vao DetailData
         DetailData.Rows.Clear()
@@ -405,7 +405,7 @@ Public Class QC_clsCheck
                          Select PRowID = JS_IsNull(m.Field(Of Object)("PRowID"), "")
         If queryAlone.Count > 0 Then
             For Each rowDetail As DataRow In DetailData.Rows
-                Dim queryItem As IEnumerable(Of DataRow) = From row In ItemData Where row.Field(Of String)("RowID").Equals(rowDetail("RowID")) Select row
+                Dim queryItem As IEnumerable(Of DataRow) = From row In ItemData Where row.Field(Of String)("RowID").Equals(rowDetail("PRowID")) Select row
                 If queryItem.Count <= 0 Then
                     rowDetail.SetColumnError("ItemID", "Mặt hàng này không có trong Tổng hợp lỗi.")
                     rowDetail.RowError = "Dòng này có cột bị lỗi"
