@@ -97,7 +97,7 @@ Public Class QC_cmbErrorList
             .AllowLoad()
             ' Users without run rights get no form and no message.
             If .IsRun = False Then Exit Sub
-            With New QC_frmErrorLevel
+            With New QC_frmErrorList
                 .MenuAllow = objMenuAllow
                 If .ShowDialog = DialogResult.OK Then
                     ' Reload happens only for a new entry; the returned entry is selected in both
