@@ -307,14 +307,14 @@ Public Class QC_frmCheck
         List.DetailData.AcceptChanges()
         For Each RowDetail In List.DetailData.Rows
             RowDetail.ClearErrors()
-            ' Only an empty string is flagged here. A DBNull cell is not equal to "".
-            If RowDetail.Item("ErrorID").Equals("") Then
+            ' An empty string or a DBNull cell is flagged here.
+            If IsDBNull(RowDetail.Item("ErrorID")) OrElse RowDetail.Item("ErrorID").Equals("") Then
                 RowDetail.SetColumnError("ErrorID", "Ô (Cell) này bắt buộc nhập.")
                 ' The column is unhidden so the error marker can be seen even if the user's layout
                 ' hid it.
                 dgvDetail.Columns.Item("ErrorID").Visible = True
             End If
-            If RowDetail.Item("iErrorCK") <= 0 Then
+            If IsDBNull(RowDetail.Item("iErrorCK")) OrElse RowDetail.Item("iErrorCK") <= 0 Then
                 RowDetail.SetColumnError("iErrorCK", "Ô (Cell) này bắt buộc nhập.")
                 dgvDetail.Columns.Item("iErrorCK").Visible = True
             End If
@@ -539,7 +539,10 @@ Public Class QC_frmCheck
     Private Sub txtMRowID_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMRowID.TextChanged
         If iStatus > 1 Then Exit Sub
         If tabList.SelectedTabPage IsNot pageDoc Then Exit Sub
-        btnAutoID.Enabled = (iStatus = 1)
+        ' The branch combo is bound after txtMRowID and still shows the previous row here, so the
+        ' current row's branch is looked up.
+        Dim drBranch As DataRow = cmbBranchID(List.ListPosition()("BranchID").ToString)
+        btnAutoID.Enabled = (iStatus = 1) AndAlso drBranch IsNot Nothing AndAlso CBool(drBranch("IsEdit"))
         DetailLoad()
     End Sub
 #End Region
