@@ -160,16 +160,16 @@ Public Class QC_frmErrorGrp
     Private Sub JS_ActionBar1_ClickUndo(ByVal Sender As Object, ByVal e As System.EventArgs) Handles JS_ActionBar1.ClickUndo
         Select Case iStatus
             Case 2
+                ' Undoing an add drops the new row at the current position, not the previously
+                ' selected one.
+                List.ListBind.RemoveAt(JS_ActionBar1.Position)
+                List.ListData.AcceptChanges()
+
                 If List.ListCount() < 1 Then
                     iStatus = 0
                 Else
                     iStatus = 1
                 End If
-
-                ' Undoing an add drops the new row at the current position, not the previously
-                ' selected one.
-                List.ListBind.RemoveAt(JS_ActionBar1.Position)
-                List.ListData.AcceptChanges()
             Case 3
                 iStatus = 1
                 ' Undoing an edit reverts every pending change in the data.
