@@ -104,6 +104,7 @@ Public Class QC_frmQCMode
             .MaxLen = txtQCModeID.Properties.MaxLength
             }
         If frm.ShowDialog = Windows.Forms.DialogResult.OK Then txtQCModeID.Text = frm.ID2
+        frm.Dispose()
     End Sub
 
     Private Sub JS_ActionBar1_ClickAdd(Sender As Object, e As EventArgs) Handles JS_ActionBar1.ClickAdd
