@@ -339,7 +339,7 @@ Public Class QC_frmStandard
     Private Sub JS_ActionBar1_ClickUndo(Sender As Object, e As EventArgs) Handles JS_ActionBar1.ClickUndo
         Select Case iStatus
             Case 2
-                If List.ListCount < 1 Then iStatus = 0 Else iStatus = 1
+                If List.ListCount <= 1 Then iStatus = 0 Else iStatus = 1
                 ' Drops the unsaved new row at the current position.
                 List.ListBind.RemoveAt(JS_ActionBar1.Position)
                 List.ListData.AcceptChanges()
