@@ -143,7 +143,7 @@ Public Class QC_rptError
     End Sub
 
     ''' <summary>
-    ''' Any exception is swallowed and gives False, so Print stops without a message. An empty but
+    ''' Any exception is shown in a message and gives False, so Print stops. An empty but
     ''' non-Nothing table still counts as success.
     ''' </summary>
     Private Function RunSP() As Boolean
@@ -170,6 +170,7 @@ Public Class QC_rptError
             End With
             If DataList Is Nothing = False Then Rtn = True
         Catch ex As Exception
+            XtraMessageBox.Show(ex.Message)
         End Try
         Return Rtn
     End Function
