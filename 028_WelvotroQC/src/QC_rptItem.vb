@@ -207,10 +207,10 @@ Public Class QC_rptItem
                 .SqlParaAdd("@OutputName", JS_Common.JS_OutputName)
                 DataList = .ReturnDataTable
             End With
-            ' Any exception or a Nothing result leaves this False, so Print shows nothing.
+            ' Any exception or a Nothing result leaves this False, so Print shows no output.
             If DataList IsNot Nothing Then l_Return = True
         Catch ex As Exception
-
+            XtraMessageBox.Show(ex.Message, Me.Text)
         End Try
         Return l_Return
     End Function
