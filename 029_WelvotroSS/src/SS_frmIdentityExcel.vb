@@ -79,23 +79,27 @@ Public Class SS_frmIdentityExcel
         ipForm.Excel = Me.MenuAllow.MenuID & "X.xlsx"
         If ipForm.ShowDialog = DialogResult.OK Then
             Libs.JS_Funs.JS_WaitFormShow()
-            DataExcel()
-            Libs.JS_Funs.JS_WaitFormClose()
+            Try
+                DataExcel()
+            Finally
+                Libs.JS_Funs.JS_WaitFormClose()
+            End Try
         End If
     End Sub
     Private Sub JS_ActionBar1_ClickSave(sender As Object, e As EventArgs) Handles JS_ActionBar1.ClickSave
         JS_ActionBar1.SaveEnable = True
         ' Each row is saved on its own, and a failed row does not stop the loop. Clearing RowError
         ' on success removes the mark left by an earlier attempt.
-        For Each row As DataRow In ListData.Rows
+        For Each row As DataRow In ListData.Select()
             If IdentitySave(row) Then
                 row.RowError = ""
+                ListData.Rows.Remove(row)
             Else
                 row.RowError = "Dòng này lưu bị lỗi"
             End If
         Next
-        ' Rows are cleared only when every row saved. Otherwise all rows stay, and the next Save
-        ' sends the successful ones again.
+        ' Rows are cleared only when every row saved. Otherwise only the failed rows stay, and the
+        ' next Save sends them alone.
         If ListData.HasErrors = False Then
             ListData.Rows.Clear()
             JS_ActionBar1.SaveEnable = False
