@@ -115,7 +115,7 @@ Public Class SS_frmIdentityList
         Dim row = List.ListPosition()
         With New SS_frmIdentityEdit
             .SelectedRow = row
-            If .ShowDialog Then
+            If .ShowDialog = Windows.Forms.DialogResult.OK Then
                 List.ListEdit()
             End If
         End With
