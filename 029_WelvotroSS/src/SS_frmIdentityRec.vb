@@ -173,8 +173,18 @@ Public Class SS_frmIdentityRec
         ' Xử lý finnal
         With List
             .SessionID = SessionID
+            ' The quantities that NetWeight set are read before the row changes: each change
+            ' makes the bound controls read the row again.
+            Dim XQty() As Decimal = {nudQtyUM1.Value, nudQtyUM2.Value, nudQtyUM3.Value}
             With .ScanItem.Rows(0)
-                ' KgNet is taken from the bound row, not the controls. Gross minus Pack1 minus
+                ' The gross weight control is not bound, so its reading is copied to the row, and
+                ' so are the quantities that NetWeight set from it (their controls write back only
+                ' on validation).
+                .Item("KgGross") = nudKgGross.Value
+                .Item("QtyUM1") = XQty(0)
+                .Item("QtyUM2") = XQty(1)
+                .Item("QtyUM3") = XQty(2)
+                ' KgNet is taken from the row, not the controls. Gross minus Pack1 minus
                 ' Pack2 equals the form's gross minus KgPack, because KgPack = Pack1 + Pack2.
                 .Item("KgNet") = .Item("KgGross") - .Item("KgPack1") - .Item("KgPack2")
             End With
