@@ -648,6 +648,7 @@ Public Class SS_frmIdentityRget
                 cmbStoreID.Text = .StoreID
                 slkLocalID.Text = .LocalID
             End If
+            .Dispose()
         End With
 
     End Sub
@@ -692,11 +693,11 @@ Public Class SS_frmIdentityRget
                 cmbStoreID.Text = tmpDataTable.Rows(0).Item("StoreID")
                 slkLocalID.Text = tmpDataTable.Rows(0).Item("LocalID")
 
-                If lblUMID1.Text.Equals("KG") Then
+                If lblUMID1.Text.ToUpper.Equals("KG") Then
                     nudKgGross.Value = tmpDataTable.Rows(0).Item("QtyUM1")
-                ElseIf lblUMID2.Text.Equals("KG") Then
+                ElseIf lblUMID2.Text.ToUpper.Equals("KG") Then
                     nudKgGross.Value = tmpDataTable.Rows(0).Item("QtyUM2")
-                ElseIf lblUMID3.Text.Equals("KG") Then
+                ElseIf lblUMID3.Text.ToUpper.Equals("KG") Then
                     nudKgGross.Value = tmpDataTable.Rows(0).Item("QtyUM3")
                 End If
                 nudQtyUM1.Value = tmpDataTable.Rows(0).Item("QtyUM1")
