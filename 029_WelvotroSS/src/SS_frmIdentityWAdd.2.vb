@@ -110,7 +110,7 @@ Partial Public Class SS_frmIdentityWAdd
     ''' Khởi tạo phần nhập liệu
     ''' </summary>
     Private Sub ItemClear()
-        cldWorkDate.DateTime = DateAdd(DateInterval.Day, 1, Today)
+        cldWorkDate.DateTime = Today
         slkLocalID.Text = ""
         slkMachineID.Text = ""
         slkMachineID2.Text = ""
