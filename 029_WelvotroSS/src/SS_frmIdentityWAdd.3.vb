@@ -275,11 +275,12 @@ Partial Public Class SS_frmIdentityWAdd
 
     Private Sub JS_ActionBar1_ClickAdd(sender As Object, e As EventArgs) Handles JS_ActionBar1.ClickAdd
         ' The button stays disabled during the save so it cannot be run twice. Any exception is
-        ' discarded, so the button is always re-enabled.
+        ' shown to the user, and the button is always re-enabled.
         JS_ActionBar1.AddEnable = False
         Try
             SaveAndNew()
         Catch ex As Exception
+            JS_MsgBox(ex.Message)
         End Try
         JS_ActionBar1.AddEnable = True
     End Sub
@@ -294,6 +295,7 @@ Partial Public Class SS_frmIdentityWAdd
                 DialogResult = DialogResult.OK
             End If
         Catch ex As Exception
+            JS_MsgBox(ex.Message)
         End Try
         JS_ActionBar1.SaveEnable = True
     End Sub
