@@ -77,7 +77,9 @@ Public Class SS_frmItemBalLocal
 
         ' GetLocalID runs first so LocalID is set when the caller reads it after the dialog
         ' closes.
-        Me.DialogResult = System.Windows.Forms.DialogResult.OK
+        If Not String.IsNullOrEmpty(LocalID) Then
+            Me.DialogResult = System.Windows.Forms.DialogResult.OK
+        End If
 
     End Sub
 
