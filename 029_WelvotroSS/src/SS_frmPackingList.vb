@@ -80,6 +80,7 @@ Public Class SS_frmPackingList
 
         '===== Kiem tra thu tu cac ki=============
         Dim xRes = From row In List.ChildData
+                   Where row.RowState <> System.Data.DataRowState.Deleted
                    Let ParentID = row.Field(Of String)("ParentID")
                    Let Pack1No = row.Field(Of Integer?)("PackNo")
                    Let Pack2No = row.Field(Of Integer?)("PackNo")
@@ -93,13 +94,14 @@ Public Class SS_frmPackingList
             ' Package numbers must run without gaps. For example, 3,4,5 gives 3 rows = 5-3+1 and
             ' passes, while 3,5,6 gives 3 rows against 4 and fails. With no rows the check is
             ' skipped.
-            If List.ChildData.Rows.Count <> vPack2No - vPack1No + 1 Then
+            If List.ChildData.Select("", "", System.Data.DataViewRowState.CurrentRows).Length <> vPack2No - vPack1No + 1 Then
                 JS_Funs.JS_MsgBox("Số thứ tự Kiện đóng vào 1 Pallet phải liên tục", MsgBoxStyle.OkOnly, JS_MsgImage.Warning, JS_MsgButton.OK)
                 Return False
             End If
         End If
         '====== Kiem tra trong luong========================
         Dim yRes = From row In List.ChildData
+                   Where row.RowState <> System.Data.DataRowState.Deleted
                    Let ParentID = row.Field(Of String)("ParentID")
                    Let Kg1Net = row.Field(Of Decimal?)("KgNet")
                    Let Kg2Net = row.Field(Of Decimal?)("KgNet")
