@@ -480,7 +480,7 @@ Partial Public Class SS_frmScaleEnded
             Case nudQtyUM1.Name
                 If lblUMID1.Text.ToUpper.Equals("KG") Then Exit Sub
                 If lblUMID2.Text.Equals(lblUMID1.Text) Then nudQtyUM2.Value = nudQtyUM1.Value
-                If lblUMID3.Text.ToUpper.Equals(lblUMID1.Text) Then nudQtyUM3.Value = nudQtyUM1.Value
+                If lblUMID3.Text.Equals(lblUMID1.Text) Then nudQtyUM3.Value = nudQtyUM1.Value
             Case nudQtyUM2.Name
                 If lblUMID2.Text.ToUpper.Equals("KG") Then Exit Sub
                 If lblUMID1.Text.Equals(lblUMID2.Text) Then nudQtyUM1.Value = nudQtyUM2.Value
@@ -488,7 +488,7 @@ Partial Public Class SS_frmScaleEnded
             Case nudQtyUM3.Name
                 If lblUMID3.Text.ToUpper.Equals("KG") Then Exit Sub
                 If lblUMID1.Text.Equals(lblUMID3.Text) Then nudQtyUM1.Value = nudQtyUM3.Value
-                If lblUMID2.Text.ToUpper.Equals(lblUMID3.Text) Then nudQtyUM2.Value = nudQtyUM3.Value
+                If lblUMID2.Text.Equals(lblUMID3.Text) Then nudQtyUM2.Value = nudQtyUM3.Value
         End Select
     End Sub
     Private Sub nudQuantitative_EditValueChanged(sender As Object, e As EventArgs) Handles nudQuantitative.EditValueChanged
@@ -519,12 +519,13 @@ Partial Public Class SS_frmScaleEnded
         Setup.DataGet()
     End Sub
     Private Sub JS_ActionBar1_ClickAdd(sender As Object, e As EventArgs) Handles JS_ActionBar1.ClickAdd
-        ' The button is disabled during save and print. Any exception ends silently here, and the
+        ' The button is disabled during save and print. Any exception is shown to the user, and the
         ' button is enabled again either way.
         JS_ActionBar1.AddEnable = False
         Try
             SaveAndNew()
         Catch ex As Exception
+            JS_MsgBox(ex.Message, MsgBoxStyle.OkOnly, JS_MsgImage.Warning, JS_MsgButton.OK)
         End Try
         JS_ActionBar1.AddEnable = True
     End Sub
@@ -536,6 +537,7 @@ Partial Public Class SS_frmScaleEnded
                 DialogResult = DialogResult.OK
             End If
         Catch ex As Exception
+            JS_MsgBox(ex.Message, MsgBoxStyle.OkOnly, JS_MsgImage.Warning, JS_MsgButton.OK)
         End Try
         JS_ActionBar1.SaveEnable = True
     End Sub
