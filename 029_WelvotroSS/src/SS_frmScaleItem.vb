@@ -186,6 +186,7 @@ Public Class SS_frmScaleItem : Inherits Libs.JS_Form
                                                 "không tương ứng.")
             BefSave = False
         End If
+        If SelectedRow IsNot Nothing Then
         With SelectedRow
             If .Item("Factor2M") > 0 Then
                 ' The tolerance is a percentage around QtyUM1 * Factor1. QtyUM1 = 10, Factor1 = 2
@@ -211,6 +212,7 @@ Public Class SS_frmScaleItem : Inherits Libs.JS_Form
                 End If
             End If
         End With
+        End If
         If Not BefSave Then SaveEnable()
     End Function
     Private Function ItemSave() As Boolean
@@ -315,9 +317,9 @@ Public Class SS_frmScaleItem : Inherits Libs.JS_Form
             Dim sBuff As String = .ReadExisting.ToLower
             If sBuff Is Nothing Then Exit Sub
             If sBuff.Equals("") Then Exit Sub
-            ' Any "g" anywhere in the lowered buffer selects GR. Only a buffer with no "g" at all
-            ' keeps KG.
-            If sBuff.Contains("g") Then
+            ' A "g" in the lowered buffer selects GR unless the buffer holds "kg". Otherwise the
+            ' unit is KG.
+            If sBuff.Contains("g") AndAlso Not sBuff.Contains("kg") Then
                 ScaleUMID = "GR"
             Else : ScaleUMID = "KG"
             End If
@@ -343,10 +345,10 @@ Public Class SS_frmScaleItem : Inherits Libs.JS_Form
     Private Sub NetWeight()
         nudKgPack.Value = nudKgPack1.Value + nudKgPack2.Value
         Dim Net As Decimal = nudKgGross.Value - nudKgPack.Value
-        ' The net fills every unit labelled KG, whatever ScaleUMID holds.
-        If lblUMID1.Text.ToUpper.Equals("KG") Then nudQtyUM1.Value = Net
-        If lblUMID2.Text.ToUpper.Equals("KG") Then nudQtyUM2.Value = Net
-        If lblUMID3.Text.ToUpper.Equals("KG") Then nudQtyUM3.Value = Net
+        ' The net fills every unit labelled with the scale's unit.
+        If lblUMID1.Text.ToUpper.Equals(ScaleUMID) Then nudQtyUM1.Value = Net
+        If lblUMID2.Text.ToUpper.Equals(ScaleUMID) Then nudQtyUM2.Value = Net
+        If lblUMID3.Text.ToUpper.Equals(ScaleUMID) Then nudQtyUM3.Value = Net
         SaveEnable()
     End Sub
     Private Sub ItemCalc()
