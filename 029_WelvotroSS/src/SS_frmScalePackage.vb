@@ -110,7 +110,7 @@ Public Class SS_frmScalePackage
                 Case "1N2"
                     ' Day-shift overtime after 18:00 must use today's date. Before 18:00 it is
                     ' only accepted before 07:00.
-                    If Now.Hour > 18 Then
+                    If Now.Hour >= 18 Then
                         If DateDiff(DateInterval.Day, CType(cldWorkDate.DateTime, Date), Today) <> 0 Then
                             JS_Common.JS_ErrorPro.SetError(cldWorkDate, "Ngày tính công không đúng.")
                             BefSave = False
@@ -134,7 +134,7 @@ Public Class SS_frmScalePackage
             If Setup.IsEmp Then If JS_Funs.JS_ErrorValidate(slkEmp1ID, "") Then BefSave = False
             If Setup.IsQuant Then If JS_Funs.JS_ErrorValidate(nudQuantitative, "") Then BefSave = False
             If JS_Funs.JS_ErrorValidate(nudQtyUM1, "") Or JS_Funs.JS_ErrorValidate(nudQtyUM2, "") Or JS_Funs.JS_ErrorValidate(nudQtyUM3, "") Then BefSave = False
-            If {lblUMID1.Text, lblUMID2.Text, lblUMID3.Text}.Contains("KG") Then
+            If {lblUMID1.Text.ToUpper, lblUMID2.Text.ToUpper, lblUMID3.Text.ToUpper}.Contains("KG") Then
                 If Setup.IsPack Then If JS_Funs.JS_ErrorValidate(nudKgPack, "") Then BefSave = False
             End If
 
@@ -473,7 +473,7 @@ Public Class SS_frmScalePackage
                 ' Fields with the same unit label are kept equal. A KG field is never mirrored
                 ' from here, because NetWeight owns it.
                 If lblUMID2.Text.Equals(lblUMID1.Text) Then nudQtyUM2.Value = nudQtyUM1.Value
-                If lblUMID3.Text.ToUpper.Equals(lblUMID1.Text) Then nudQtyUM3.Value = nudQtyUM1.Value
+                If lblUMID3.Text.Equals(lblUMID1.Text) Then nudQtyUM3.Value = nudQtyUM1.Value
             Case nudQtyUM2.Name
                 If lblUMID2.Text.ToUpper.Equals("KG") Then Exit Sub
                 If lblUMID1.Text.Equals(lblUMID2.Text) Then nudQtyUM1.Value = nudQtyUM2.Value
@@ -481,7 +481,7 @@ Public Class SS_frmScalePackage
             Case nudQtyUM3.Name
                 If lblUMID3.Text.ToUpper.Equals("KG") Then Exit Sub
                 If lblUMID1.Text.Equals(lblUMID3.Text) Then nudQtyUM1.Value = nudQtyUM3.Value
-                If lblUMID2.Text.ToUpper.Equals(lblUMID3.Text) Then nudQtyUM2.Value = nudQtyUM3.Value
+                If lblUMID2.Text.Equals(lblUMID3.Text) Then nudQtyUM2.Value = nudQtyUM3.Value
         End Select
     End Sub
     Private Sub nudQuantitative_EditValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles nudQuantitative.EditValueChanged
@@ -527,6 +527,7 @@ Public Class SS_frmScalePackage
         Try
             SaveAndNew()
         Catch ex As Exception
+            JS_Funs.JS_MsgBox(ex.Message, MsgBoxStyle.OkOnly, Libs.JS_MsgImage.Err, Libs.JS_MsgButton.Ok)
         End Try
         JS_ActionBar1.AddEnable = True
     End Sub
@@ -536,6 +537,7 @@ Public Class SS_frmScalePackage
             ' The form closes with OK only after a save and print succeed.
             If IdentitySave() Then Print(List.IdentityID) : Me.DialogResult = DialogResult.OK
         Catch ex As Exception
+            JS_Funs.JS_MsgBox(ex.Message, MsgBoxStyle.OkOnly, Libs.JS_MsgImage.Err, Libs.JS_MsgButton.Ok)
         End Try
         JS_ActionBar1.SaveEnable = True
     End Sub
