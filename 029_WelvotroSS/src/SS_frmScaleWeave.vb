@@ -220,7 +220,7 @@ Public Class SS_frmScaleWeave
                 If str Is Nothing Then Exit Sub
                 If str.Equals("") Then Exit Sub
 
-                If str.Contains("g") Then
+                If str.Contains("g") AndAlso Not str.Contains("kg") Then
                     ScaleUMID = "GR"
                 Else
                     ScaleUMID = "KG"
