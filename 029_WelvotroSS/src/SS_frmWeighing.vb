@@ -86,7 +86,7 @@ Public Class SS_frmWeighing
                 ' reload.
                 .List = List
                 .MenuAllow = MenuAllow.Clone
-                If .ShowDialog(Me) Then txtScanID.Text = ""
+                If .ShowDialog(Me) <> System.Windows.Forms.DialogResult.Cancel Then txtScanID.Text = ""
             End With
         End If
     End Sub
