@@ -67,7 +67,7 @@ Public Class AD_frmUserLine
             .Svr.IsShowEx = False
             .Svr.LoginID = JS_Common.JS_LoginID
             .CustomerID = "SVR1"
-            IsConnected = JS_Common.JS_SVR.IsConnected()
+            IsConnected = .IsConnected()
             If IsConnected = False Then
                 .CustomerID = "SVR2"
                 IsConnected = .IsConnected()
