@@ -61,6 +61,11 @@ Public Class CZ_clsItemTmp
         Next
 
         With JS_Common.JS_SVR
+            .SqlCmdType = CommandType.Text
+            .SqlText = "DELETE CZ_tblItemTmp WHERE (SessionID=@SessionID)"
+            .SqlParaClear()
+            .SqlParaAdd("@SessionID", SessionID)
+            If Not .ExecNonQuery Then Return False
             .SqlCmdType = CommandType.StoredProcedure
             .SqlText = "CZ_spItemTmp_Save"
             .SqlParaClear()
