@@ -37,6 +37,7 @@ Public Class YP_clsDailyList
     End Sub
 
     Public Sub DataGet()
+        MRowID = ""
         Try
             With JS_SVR
                 .SqlCmdType = CommandType.StoredProcedure
@@ -52,7 +53,7 @@ Public Class YP_clsDailyList
 
                 Dim da As DataTable = .ReturnDataTable()
                 ' Only the first row is read. If the result is empty, this line throws and the
-                ' error is caught below, so MRowID keeps its previous value.
+                ' error is caught below, so MRowID stays empty.
                 MRowID = da.Rows(0)("MRowID")
             End With
         Catch ex As Exception
