@@ -131,11 +131,12 @@ Public Class YP_clsDailySche
                 .SqlParaAdd("@ItemID", para.ItemID)
 
                 ItemData = .ReturnDataTable()
-                ' ItemBind now points at the new table, and ItemPosition indexes ItemData by
-                ' ItemBind.Position. The two must stay in step.
+                ' ItemBind now points at the new table, and ItemPosition reads the current row
+                ' through ItemBind. The two must stay in step.
                 ItemBind.DataSource = ItemData
             End With
         Catch ex As Exception
+            Throw
 
         End Try
 
@@ -180,7 +181,7 @@ Public Class YP_clsDailySche
             iRow = ItemData.NewRow()
             JS_FixNull(iRow)
         Else
-            iRow = ItemData.Rows(ItemBind.Position)
+            iRow = CType(ItemBind.Current, DataRowView).Row
             If iRow.RowState = DataRowState.Deleted Or iRow.RowState = DataRowState.Detached Then
                 ' AcceptChanges drops the deleted rows. The method then calls itself to re-read
                 ' whatever row is now at the same position.
@@ -234,11 +235,12 @@ Public Class YP_clsDailySche
             ' Any returned row counts as an overlap. The rows are shown in a modal grid, and True
             ' is returned after the dialog closes.
             If Not da Is Nothing AndAlso da.Rows.Count > 0 Then
-                Dim frm As New AP_frmShowData With {
+                Using frm As New AP_frmShowData With {
                     .GridID = "YPERR",
                     .Msg = "Dữ liệu lịch theo máy bị trùng, Anh/Chị vui lòng kiểm tra lại.",
                     .Data = da}
-                frm.ShowDialog()
+                    frm.ShowDialog()
+                End Using
                 Return True
             Else
                 Return False
