@@ -29,8 +29,8 @@ Public Class YP_clsDailyWorkWeave
     ''' <summary> 設備整經機作業資料讀入 </summary>
     ''' <returns></returns>
     Public Function ItemLoad() As Boolean
-        ' Any exception from the server call is swallowed, so False covers both a failed call and
-        ' a Nothing table. True can still mean zero rows.
+        ' Any exception from the server call is traced and clears ItemData, so False covers both a
+        ' failed call and a Nothing table. True can still mean zero rows.
         Dim _vBol As Boolean = False
 
         Try
@@ -56,6 +56,8 @@ Public Class YP_clsDailyWorkWeave
             If Me.ItemData IsNot Nothing Then _vBol = True
 
         Catch ex As Exception
+            Me.ItemData = Nothing
+            System.Diagnostics.Trace.TraceError(ex.ToString())
         End Try
 
         Return _vBol
