@@ -28,8 +28,8 @@ Public Class YP_clsDailyWorkYarn
     ''' <summary> 設備紡紗機作業資料讀入 </summary>
     ''' <returns></returns>
     Public Function ItemLoad() As Boolean
-        ' Any exception is swallowed, so False covers both a failed call and a Nothing table. True
-        ' can still mean zero rows.
+        ' Any exception is traced and clears ItemData, so False covers both a failed call and a
+        ' Nothing table. True can still mean zero rows.
         Dim _vBol As Boolean = False
 
         Try
@@ -53,6 +53,8 @@ Public Class YP_clsDailyWorkYarn
             If Me.ItemData IsNot Nothing Then _vBol = True
 
         Catch ex As Exception
+            Me.ItemData = Nothing
+            System.Diagnostics.Trace.WriteLine(ex.ToString())
         End Try
 
         Return _vBol
