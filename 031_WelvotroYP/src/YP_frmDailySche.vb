@@ -329,9 +329,9 @@ Public Class YP_frmDailySche
                     If Not Welvotro.AP.Func.AP_ConfirmAlert() = DialogResult.OK Then Exit Sub
 
                     For Each row As DataRow In dgbItem.CheckSelection.SelectedRows
-                        ' A row with a blank RowID ends the whole loop. Rows after it are not
-                        ' deleted and the grid is not reloaded.
-                        If row("RowID").Equals("") Then Exit Sub
+                        ' A row with a blank RowID is skipped. Rows after it are still
+                        ' deleted and the grid is reloaded.
+                        If row("RowID").Equals("") Then Continue For
                         Plan.ListDel(CStr(row("RowID")))
                     Next
                     ItemLoad()
