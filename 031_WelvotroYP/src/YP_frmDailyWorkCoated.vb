@@ -4,6 +4,7 @@ Imports Welvotro.Libs
 Public Class YP_frmDailyWorkCoated
     Private Property Work As YP_clsDailyWorkCoated = New YP_clsDailyWorkCoated()
     Private Property Setup As YP_clsSetup = New YP_clsSetup()
+    Private bItemLoaded As Boolean = False
 
     Private Property QtyCalc1 As AP.AP_QtyCalc = New AP.AP_QtyCalc() With {.QtyUM3 = ""}
     Private Property QtyCalc2 As AP.AP_QtyCalc = New AP.AP_QtyCalc() With {.QtyUM3 = ""}
@@ -241,10 +242,12 @@ Public Class YP_frmDailyWorkCoated
         Return True
     End Function
     Private Sub ItemLoad()
+        bItemLoaded = False
         If Not BefLoad() Then Return
         If Not ScheGet() Then Return
         If Not Work.ItemLoad() Then Return
         If Not Work.WorkEmp.EmpLoad() Then Return
+        bItemLoaded = True
 
         dgcItem.DataSource = Work.ItemData
         dgbItem.ExpandAllGroups()
@@ -302,6 +305,7 @@ Public Class YP_frmDailyWorkCoated
         ' Editing requires a prior successful load of the schedule and its items.
         If Work.WorkEmp.Daily.MRowID.Equals("") OrElse Work.ItemData.Rows.Count <= 0 Then JS_ActionBar1.MsgSet = "Anh/Chị chưa click: Đọc dữ liệu." : Return
         ItemLoad()
+        If Not bItemLoaded Then Return
 
         ' Set after ItemLoad, because the rebind inside it resets iStatus to 0 or 1.
         iStatus = 3
@@ -400,7 +404,7 @@ Public Class YP_frmDailyWorkCoated
         Select Case e.Button.Tag
             Case "Emp"
                 Dim F As New Libs.JS_Find With {.DataField = "DepartID3", .DataFunc = "Like", .DataValue = slkDepartID.Text}
-                Dim frm As New AP.AP_frmPrintList
+                Using frm As New AP.AP_frmPrintList
                 With frm
                     .FindDefault.Add(F)
                     .IsFindWhenOpen = True
@@ -427,15 +431,17 @@ Public Class YP_frmDailyWorkCoated
                         tabGrid.SelectedTabPage = page2
                     End If
                 End With
+                End Using
             Case "Excel"
-                Dim frm As New Libs.AP_ImportExcel With {.Excel = "YPWEE.xlsx"}
+                Using frm As New Libs.AP_ImportExcel With {.Excel = "YPWEE.xlsx"}
                 If frm.ShowDialog = DialogResult.OK Then
                     Libs.JS_Funs.JS_WaitFormShow()
-                    If Not Work.WorkEmp.EmpExcel() Then Return
+                    If Not Work.WorkEmp.EmpExcel() Then Libs.JS_Funs.JS_WaitFormClose() : Return
                     dgcEmp.DataSource = Work.WorkEmp.EmpData
                     Libs.JS_Funs.JS_WaitFormClose()
                     tabGrid.SelectedTabPage = page2
                 End If
+                End Using
             Case "IV"
                 ' Copies the MF quantities into the IV columns for every item, then recomputes the
                 ' salary quantities.
