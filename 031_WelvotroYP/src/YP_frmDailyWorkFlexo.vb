@@ -479,7 +479,10 @@ jsFat:
                 Dim ex As New AP_ImportExcel With {.Excel = "YPWEE.xlsx"}
                 If ex.ShowDialog <> DialogResult.OK Then Return
                 JS_WaitFormShow()
-                If Not Work.WorkEmp.EmpExcel Then Return
+                If Not Work.WorkEmp.EmpExcel Then
+                    JS_WaitFormClose()
+                    Return
+                End If
                 dgcEmp.DataSource = Work.WorkEmp.EmpData
                 JS_WaitFormClose()
 
