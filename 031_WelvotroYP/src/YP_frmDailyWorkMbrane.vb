@@ -424,7 +424,10 @@ Public Class YP_frmDailyWorkMbrane
                 With New Libs.AP_ImportExcel With {.Excel = "YPWEE.xlsx"}
                     If .ShowDialog = DialogResult.OK Then
                         Libs.JS_Funs.JS_WaitFormShow()
-                        If Work.WorkEmp.EmpExcel() = False Then Exit Sub
+                        If Work.WorkEmp.EmpExcel() = False Then
+                            Libs.JS_Funs.JS_WaitFormClose()
+                            Exit Sub
+                        End If
                         dgcEmp.DataSource = Work.WorkEmp.EmpData
                         Libs.JS_Funs.JS_WaitFormClose()
                         tabGrid.SelectedTabPage = page2
