@@ -544,7 +544,7 @@ Public Class YP_frmDailyWorkPackage : Inherits JS_Form
         If e.RowHandle < 0 Then Return
         Dim row As DataRow = dgbItem.GetDataRow(e.RowHandle)
         If Not row("FItemID").StartsWith("06") Then Return
-        Dim frm As New SS.SS_frmScalePackage
+        Using frm As New SS.SS_frmScalePackage
         With frm
             With .List
                 .PackageRow = row
@@ -562,6 +562,7 @@ Public Class YP_frmDailyWorkPackage : Inherits JS_Form
             ' A confirmed weighing reloads the grid so the new quantities show.
             If .ShowDialog = DialogResult.OK Then ItemLoad()
         End With
+        End Using
     End Sub
 
 #End Region
