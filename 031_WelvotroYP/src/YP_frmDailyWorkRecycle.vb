@@ -510,7 +510,10 @@ GoTiep:
             With objList
                 If .ShowDialog <> DialogResult.OK Then Exit Sub
                 JS_WaitFormShow()
-                If Not Work.WorkEmp.EmpExcel Then Exit Sub
+                If Not Work.WorkEmp.EmpExcel Then
+                    JS_WaitFormClose()
+                    Exit Sub
+                End If
                 dgcEmp.DataSource = Work.WorkEmp.EmpData
                 JS_WaitFormClose()
                 tabGrid.SelectedTabPage = page2
