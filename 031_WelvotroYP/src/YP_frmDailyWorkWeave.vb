@@ -285,6 +285,7 @@ Public Class YP_frmDailyWorkWeave
     Private Sub ClickSave(sender As Object, e As EventArgs)
         ' Every save gets a fresh SessionID, and OptionSave below stores the listed selections
         ' under it before the items are saved.
+        If BefSave() = False Then Exit Sub
         Work.Daily.SessionID = Libs.JS_Funs.JS_NewID
         If OptionSave() = False Then Exit Sub
         If Work.TmpSave() = False Then Exit Sub
@@ -338,7 +339,10 @@ Public Class YP_frmDailyWorkWeave
                     Dim Excel As New Libs.AP_ImportExcel With {.Excel = "YPWE.xlsx"}
                     If Excel.ShowDialog = Windows.Forms.DialogResult.OK Then
                         Libs.JS_Funs.JS_WaitFormShow()
-                        If Work.ItemExcel() = False Then Exit Sub
+                        If Work.ItemExcel() = False Then
+                            Libs.JS_Funs.JS_WaitFormClose()
+                            Exit Sub
+                        End If
                         dgcItem.DataSource = Work.ItemData
                         ' When IsWorkQty is off, SS quantities always come from the warehouse
                         ' receipt (IV) columns. ShowingEditor blocks typing into them for the same
