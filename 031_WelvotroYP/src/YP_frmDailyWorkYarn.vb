@@ -463,7 +463,7 @@ Public Class YP_frmDailyWorkYarn
             Dim vImportExcel As New Libs.AP_ImportExcel With {.Excel = "YPWEE.xlsx"}
             If vImportExcel.ShowDialog() <> DialogResult.OK Then Return
             Libs.JS_Funs.JS_WaitFormShow()
-            If Not Work.WorkEmp.EmpExcel Then Return
+            If Not Work.WorkEmp.EmpExcel Then Libs.JS_Funs.JS_WaitFormClose() : Return
             dgcEmp.DataSource = Work.WorkEmp.EmpData
             Libs.JS_Funs.JS_WaitFormClose()
         ElseIf vTag = "IV" Then
