@@ -387,8 +387,9 @@ Public Class YP_frmItemSheet1
         Dim sValue As String
         sValue = dgbDetail.GetRowCellValue(e.RowHandle, e.Column.Name)
         Dim rowFind = txt.GetRowByKeyValue(sValue)
-        ' A key not found in the lookup leaves the name columns as they were.
-        If rowFind Is Nothing Then Exit Sub
+        ' A key not found in the lookup leaves the name columns as they were, except the employee
+        ' columns, which are cleared.
+        If rowFind Is Nothing AndAlso e.Column.Name <> "Emp01ID" Then Exit Sub
         Select Case e.Column.Name
             Case "Emp01ID"
                 If rowFind Is Nothing Then
@@ -507,9 +508,9 @@ Public Class YP_frmItemSheet1
         ' details when the list position moves.
         txtMRowID.Width = 0
 
-        ' ClickBef is attached to save and to the before-edit and before-delete events, so the
+        ' ClickBef is attached to the before-save, before-edit and before-delete events, so the
         ' lock-date check runs ahead of each of them.
-        AddHandler JS_ActionBar1.ClickSave, AddressOf ClickBef
+        AddHandler JS_ActionBar1.ClickSaveBef, AddressOf ClickBef
         AddHandler JS_ActionBar1.ClickEditBef, AddressOf ClickBef
         AddHandler JS_ActionBar1.ClickDelBef, AddressOf ClickBef
 
@@ -671,6 +672,7 @@ Public Class YP_frmItemSheet1
     End Sub
 
     Private Sub JS_ActionBar1_ClickSave(ByVal Sender As Object, ByVal e As EventArgs) Handles JS_ActionBar1.ClickSave
+        If Sender.Tag.Equals("Deny") Then Exit Sub 'Neu Sender.Tag = "Deny" thi khong xu ly nua
         If BefSave(0) = False Then Exit Sub
 
         With List
@@ -690,7 +692,7 @@ Public Class YP_frmItemSheet1
     Private Sub JS_ActionBar1_ClickUndo(ByVal Sender As Object, ByVal e As EventArgs) Handles JS_ActionBar1.ClickUndo
         Select Case iStatus
             Case 2
-                If List.ListCount < 1 Then
+                If List.ListCount <= 1 Then
                     iStatus = 0
                 Else
                     iStatus = 1
@@ -813,6 +815,7 @@ Public Class YP_frmItemSheet1
             flpTools.HidePopup()
 lỗi:
             JS_WaitFormClose()
+            If Err.Number <> 0 Then JS_ActionBar1.MsgSet = Err.Description
         End If
         flpTools.Options.CloseOnOuterClick = True
     End Sub
