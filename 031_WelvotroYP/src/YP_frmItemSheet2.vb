@@ -905,15 +905,17 @@ Public Class YP_frmItemSheet2
         With New Libs.AP_ImportExcel
             .Excel = "YPL.xlsx"
             If .ShowDialog = Windows.Forms.DialogResult.OK Then
-                ' Any error during the import jumps to closing the wait form. The flyout then
-                ' stays open and the grid is not rebound.
+                ' Any error during the import jumps to closing the wait form and its message is
+                ' shown. The flyout then stays open and the grid is not rebound.
                 On Error GoTo ExitLine2
                 Libs.JS_Funs.JS_WaitFormShow()
                 List.DetailExcel()
                 dgcDetail.DataSource = List.DetailData
                 flpTools.HidePopup()
 ExitLine2:
+                Dim errText As String = IIf(Err.Number <> 0, Err.Description, "")
                 Libs.JS_Funs.JS_WaitFormClose()
+                If errText <> "" Then JS_ActionBar1.MsgSet = errText
             End If
         End With
 
