@@ -404,7 +404,7 @@ Public Class YP_frmItemSheet3
         txtMRowID.Width = 0
         '
         'Events Save
-        AddHandler JS_ActionBar1.ClickSave, AddressOf ClickBef
+        AddHandler JS_ActionBar1.ClickSaveBef, AddressOf ClickBef
         AddHandler JS_ActionBar1.ClickEditBef, AddressOf ClickBef
         AddHandler JS_ActionBar1.ClickDelBef, AddressOf ClickBef
         '
@@ -566,7 +566,7 @@ Public Class YP_frmItemSheet3
     Private Sub JS_ActionBar1_ClickUndo(ByVal Sender As System.Object, ByVal e As System.EventArgs) Handles JS_ActionBar1.ClickUndo
         Select Case iStatus
             Case 2
-                If List.ListCount < 1 Then
+                If List.ListCount <= 1 Then
                     iStatus = 0
                 Else
                     iStatus = 1
@@ -694,6 +694,7 @@ Public Class YP_frmItemSheet3
             flpTools.HidePopup()
 L0:
             JS_WaitFormClose()
+            If Err.Number <> 0 Then JS_ActionBar1.MsgSet = Err.Description
         End If
         '
         flpTools.Options.CloseOnOuterClick = True
