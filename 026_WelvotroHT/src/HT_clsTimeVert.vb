@@ -326,6 +326,7 @@ Public Class HT_clsTimeVert
             .Msg = "Danh sách bên dưới là những Nhân viên chấm công bị trùng." & vbCrLf & "Anh/Chị vui lòng kiểm tra lại nhé."
             .Data = dt
             .ShowDialog()
+            .Dispose()
         End With
         Return True
     End Function
