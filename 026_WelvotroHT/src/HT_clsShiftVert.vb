@@ -411,6 +411,7 @@ Public Class HT_clsShiftVert
 
                 .Data = dt
                 .ShowDialog()
+                .Dispose()
             End With
             Return True
         End If
@@ -445,6 +446,7 @@ Public Class HT_clsShiftVert
 
                 .Data = dt
                 .ShowDialog()
+                .Dispose()
 
                 ' Even when violations are listed, this returns True only if the dialog's Result
                 ' is 1.

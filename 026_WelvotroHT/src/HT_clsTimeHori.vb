@@ -325,6 +325,7 @@ Public Class HT_clsTimeHori
 			.Msg = "Danh sách bên dưới là những Nhân viên chấm công bị trùng." & vbCrLf & "Anh/Chị vui lòng kiểm tra lại nhé."
 			.Data = dtE
 			.ShowDialog()
+			.Dispose()
 		End With
 		Return True
 	End Function

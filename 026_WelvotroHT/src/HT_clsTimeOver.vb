@@ -282,6 +282,7 @@ Public Class HT_clsTimeOver
                 .Msg = "Danh sách bên dưới là những Nhân viên đã đăng ký làm thêm giờ bị trùng (nhập nhiều lần)." & vbCrLf & "Anh/Chị vui lòng kiểm tra lại nhé."
                 .Data = dt
                 .ShowDialog()
+                .Dispose()
             End With
             Return True
         End If
@@ -313,6 +314,7 @@ Public Class HT_clsTimeOver
                 .Msg = "Danh sách bên dưới là những Nhân viên làm thêm giờ Vượt quá qui định." & vbCrLf & "Anh/Chị vui lòng kiểm tra lại nhé."
                 .Data = dt
                 .ShowDialog()
+                .Dispose()
                 ' Returns True only when the dialog's Result is 1; any other result returns
                 ' False.
                 If .Result = 1 Then
