@@ -568,6 +568,7 @@ Public Class HT_frmItemPrice
                         .MenuAllow = MenuAllow.Clone
                         .Receiver = ""
                         .ShowDialog()
+                        .Dispose()
                     End With
             End Select
         End With

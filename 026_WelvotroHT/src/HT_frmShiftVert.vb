@@ -582,6 +582,7 @@ Public Class HT_frmShiftVert
                         Case 2
                             Dim frm As New AP_frmSmsBrand2() With {.MenuAllow = MenuAllow.Clone, .Receiver = ""}
                             frm.ShowDialog()
+                            frm.Dispose()
                     End Select
                 End If
             End If

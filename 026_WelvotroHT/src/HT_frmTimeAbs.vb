@@ -579,6 +579,7 @@ Public Class HT_frmTimeAbs
                             .MenuAllow = MenuAllow.Clone
                             .Receiver = ""
                             .ShowDialog()
+                            .Dispose()
                         End With
                 End Select
             End If

@@ -500,6 +500,7 @@ Public Class HT_frmTimeOver
                             .MenuAllow = MenuAllow.Clone
                             .Receiver = ""
                             .ShowDialog()
+                            .Dispose()
                         End With
                 End Select
             End If

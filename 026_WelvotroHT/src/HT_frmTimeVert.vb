@@ -748,6 +748,7 @@ Public Class HT_frmTimeVert
                             .MenuAllow = MenuAllow.Clone()
                             .Receiver = ""
                             .ShowDialog()
+                            .Dispose()
                         End With
                 End Select
             End If
