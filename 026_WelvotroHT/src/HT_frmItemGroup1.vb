@@ -670,6 +670,7 @@ Public Class HT_frmItemGroup1
 				Next
 				tabDetail.SelectedTabPage = pageEmp
 			End If
+			.Dispose()
 		End With
 		flpTools.Options.CloseOnOuterClick = True
 	End Sub

@@ -715,6 +715,7 @@ Public Class HT_frmItemGroup2
                 Next
                 tabDetail.SelectedTabPage = pageEmp
             End If
+            .Dispose()
         End With
         flpTools.Options.CloseOnOuterClick = True
     End Sub

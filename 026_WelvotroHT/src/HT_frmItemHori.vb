@@ -689,6 +689,7 @@ Public Class HT_frmItemHori
                     dr.Item("EmpName") = .Listed(k).EmpName
                 Next
             End If
+            .Dispose()
         End With
         flpTools.Options.CloseOnOuterClick = True
     End Sub

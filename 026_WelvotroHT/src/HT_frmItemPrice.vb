@@ -741,6 +741,7 @@ Public Class HT_frmItemPrice
                     row.Item("EmpName") = .Listed(i).EmpName
                 Next
             End If
+            .Dispose()
         End With
         flpTools.Options.CloseOnOuterClick = True
     End Sub

@@ -655,6 +655,7 @@ Public Class HT_frmItemVert
                 End With
             Next
         End If
+        oFrm.Dispose()
         oFrm = Nothing
         flpTools.Options.CloseOnOuterClick = True
     End Sub

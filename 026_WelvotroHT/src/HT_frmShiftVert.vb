@@ -732,6 +732,7 @@ Public Class HT_frmShiftVert
                 tRow.Item("EmpName") = frm.Listed(i).EmpName
             Next
         End If
+        frm.Dispose()
 
         flpTools.Options.CloseOnOuterClick = True
 

@@ -704,6 +704,7 @@ Public Class HT_frmTimeAbs
                     End With
                 Next
             End If
+            .Dispose()
         End With
         flpTools.Options.CloseOnOuterClick = True
     End Sub

@@ -542,6 +542,7 @@ Public Class HT_frmTimeHori
                     R("EmpName") = .Listed(l).EmpName
                 Next
             End If
+            .Dispose()
         End With
         flpTools.Options.CloseOnOuterClick = True
     End Sub

@@ -612,6 +612,7 @@ Public Class HT_frmTimeOver
                     Row!EmpName = .Listed(i).EmpName
                 Next
             End If
+            .Dispose()
         End With
         '----
         flpTools.Options.CloseOnOuterClick = True

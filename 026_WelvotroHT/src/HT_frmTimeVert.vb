@@ -879,6 +879,7 @@ Public Class HT_frmTimeVert
                     _row.Item("SalaryID") = .Listed(i).SalaryID
                 Next
             End If
+            .Dispose()
         End With
         flpTools.Options.CloseOnOuterClick = True
     End Sub
