@@ -249,7 +249,7 @@ Public Class HT_frmItemGroup1
 					dgvItem.Columns("ItemID").Visible = True
 				End If
 
-				If _Rows("UMID").Equals("") Then
+				If JS_Funs.JS_IsNull(_Rows("UMID"), "").Equals("") Then
 					_Rows.SetColumnError("UMID", "Ô (Cell) này bắt buộc nhập.")
 					dgvItem.Columns("UMID").Visible = True
 				End If
@@ -257,7 +257,7 @@ Public Class HT_frmItemGroup1
 				' When the chosen step carries a CheckText, the series or item ID must contain it
 				' as a substring. If it does not, the error goes on StepID.
 				If Not _Rows("CheckText").Equals("") Then
-					If _Rows("ItemID").Equals("") Then
+					If JS_Funs.JS_IsNull(_Rows("ItemID"), "").Equals("") Then
 						If Not _Rows("SeriesID").Contains(_Rows("CheckText")) Then
 							_Rows.SetColumnError("StepID", "Ô (Cell) này nhập không đúng.")
 							dgvItem.Columns("StepID").Visible = True

@@ -258,7 +258,7 @@ Public Class HT_frmItemGroup2
                 End If
 
 
-                If .Item("UMID").Equals("") Then
+                If JS_IsNull(.Item("UMID"), "").Equals("") Then
                     .SetColumnError("UMID", "Ô (Cell) này bắt buộc nhập.")
                     dgvItem.Columns("UMID").Visible = True
                 End If
@@ -266,7 +266,7 @@ Public Class HT_frmItemGroup2
                 ' inside the SeriesID when ItemID is empty. For example, CheckText "AB" accepts
                 ' ItemID "XAB01" and rejects "XC01".
                 If Not oRow("CheckText").Equals("") Then
-                    If oRow("ItemID").Equals("") Then
+                    If JS_IsNull(oRow("ItemID"), "").Equals("") Then
                         If Not oRow("SeriesID").Contains(oRow("CheckText")) Then
                             oRow.SetColumnError("StepID", "Ô (Cell) này nhập không đúng.")
                             dgvItem.Columns("StepID").Visible = True

@@ -238,7 +238,7 @@ Public Class HT_frmItemPrice
                 dgvItem.Columns("SeriesID").Visible = True
                 dgvItem.Columns("ItemID").Visible = True
             End If
-            If row.Item("UMID").Equals("") Then
+            If JS_IsNull(row.Item("UMID"), "").Equals("") Then
                 row.SetColumnError("UMID", "Ô (Cell) này bắt buộc nhập.")
                 dgvItem.Columns("UMID").Visible = True
             End If
@@ -246,7 +246,7 @@ Public Class HT_frmItemPrice
             ' is set. The test is a substring match. For example, CheckText "AB" accepts item
             ' "AB-01" but not "CD-01".
             If Not row.Item("CheckText").Equals("") Then
-                If row.Item("ItemID").Equals("") Then
+                If JS_IsNull(row.Item("ItemID"), "").Equals("") Then
                     If Not row.Item("SeriesID").Contains(row.Item("CheckText")) Then
                         row.SetColumnError("StepID", "Ô (Cell) này nhập không đúng.")
                         dgvItem.Columns("StepID").Visible = True

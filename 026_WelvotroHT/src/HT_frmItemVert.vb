@@ -253,7 +253,7 @@ Public Class HT_frmItemVert
                     End If
                 End If
 
-                If .Item("UMID").Equals("") Then
+                If JS_IsNull(.Item("UMID"), "").Equals("") Then
                     .SetColumnError("UMID", "Ô (Cell) này bắt buộc nhập.")
                     dgvDetail.Columns("UMID").Visible = True
                 End If
