@@ -99,7 +99,7 @@ Public Class HT_frmMachineTime1Edit
                         dgvList.Columns("OffsetID").Visible = True
                     End If
                 End If
-                If _dr("ShiftID").Equals("") Then
+                If Convert.ToString(_dr("ShiftID")).Equals("") Then
                     _dr.SetColumnError("ShiftID", "Ô (Cell) này bắt buộc nhập.")
                     dgvList.Columns("ShiftID").Visible = True
                 End If

@@ -262,7 +262,7 @@ Public Class HT_frmTimeAbs
                 ' the shift's hours. A row with zero hours needs neither; only negative hours are
                 ' rejected.
                 If .Item("WorkHour1") > 0 Then
-                    If .Item("ShiftID").Equals("") Then .SetColumnError("ShiftID", "Ô (Cell) này bắt buộc nhập.") : dgvEmp.Columns("ShiftID").Visible = True
+                    If Convert.ToString(.Item("ShiftID")).Equals("") Then .SetColumnError("ShiftID", "Ô (Cell) này bắt buộc nhập.") : dgvEmp.Columns("ShiftID").Visible = True
                     If .Item("HalfID").Equals("") Then .SetColumnError("HalfID", "Ô (Cell) này bắt buộc nhập.") : dgvEmp.Columns("HalfID").Visible = True
                     If .Item("WorkHour1") > .Item("ShiftHour") Then .SetColumnError("WorkHour1", "Số giờ xin nghỉ tối đa là: " + .Item("ShiftHour").ToString)
                     ' 4NC is the full-shift type, so it needs the full shift hours. For example,

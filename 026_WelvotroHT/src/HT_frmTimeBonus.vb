@@ -220,7 +220,7 @@ Public Class HT_frmTimeBonus
                 ' A row with hours needs a shift. Zero hours needs none. Negative hours are
                 ' flagged.
                 If .Item("WorkHour") > 0 Then
-                    If .Item("ShiftID").Equals("") Then
+                    If Convert.ToString(.Item("ShiftID")).Equals("") Then
                         .SetColumnError("ShiftID", "Ô (Cell) này bắt buộc nhập.")
                         dgvEmp.Columns("ShiftID").Visible = True
                     End If

@@ -228,7 +228,7 @@ Public Class HT_frmTimeOver
         mDate2 = cmbPeriodID.GetColumnValue("Date2", Today)
         For Each Row As DataRow In List.EmpData.Rows
             Row.ClearErrors()
-            If Row("ShiftID").Equals("") Then
+            If Convert.ToString(Row("ShiftID")).Equals("") Then
                 Row.SetColumnError("ShiftID", "Ô (Cell) này bắt buộc nhập.")
                 ' The column is made visible so a hidden column's error can still be seen.
                 dgvEmp.Columns("ShiftID").Visible = True

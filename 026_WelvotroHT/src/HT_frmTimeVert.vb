@@ -254,7 +254,7 @@ Public Class HT_frmTimeVert
                 ' Any positive hours need a shift. Negative hours are always rejected.
                 If .Item("WorkHour") > 0 Then
                     'WorkHour
-                    If .Item("ShiftID").Equals("") Then
+                    If Convert.ToString(.Item("ShiftID")).Equals("") Then
                         .SetColumnError("ShiftID", "Ô (Cell) này bắt buộc nhập.")
                         dgvEmp.Columns("ShiftID").Visible = True
                     End If
