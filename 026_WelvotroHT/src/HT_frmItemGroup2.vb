@@ -299,7 +299,7 @@ Public Class HT_frmItemGroup2
 
 		Dim SearchX As JS_SearchX = TryCast(dgvItem.Columns(e.Column.Name).ColumnEdit, JS_SearchX)
 		If SearchX Is Nothing Then Exit Sub
-		Dim sKey As String = CType(dgvItem.GetRowCellValue(e.RowHandle, e.Column.Name), String)
+		Dim sKey As String = Convert.ToString(dgvItem.GetRowCellValue(e.RowHandle, e.Column.Name))
 		Dim RowSeek As Object = SearchX.GetRowByKeyValue(sKey)
 		If RowSeek Is Nothing Then Exit Sub
 

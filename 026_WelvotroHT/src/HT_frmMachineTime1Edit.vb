@@ -134,7 +134,7 @@ Public Class HT_frmMachineTime1Edit
             Case "ShiftID"
                 Dim _slk As Libs.JS_SearchX = TryCast(dgvList.Columns(e.Column.Name).ColumnEdit, Libs.JS_SearchX)
                 If _slk Is Nothing Then Exit Sub
-                Dim _Value As String = dgvList.GetRowCellValue(e.RowHandle, e.Column.Name)
+                Dim _Value As String = Convert.ToString(dgvList.GetRowCellValue(e.RowHandle, e.Column.Name))
                 Dim _Search As Object = _slk.GetRowByKeyValue(_Value)
                 If _Search Is Nothing Then Exit Sub
 

@@ -303,7 +303,7 @@ Public Class HT_frmTimeAbs
                 Dim _Coms As Libs.JS_SearchX = TryCast(dgvEmp.Columns(e.Column.Name).ColumnEdit, JS_SearchX)
                 If _Coms Is Nothing Then Exit Sub
                 '///
-                Dim EmpID As String = CStr(dgvEmp.GetRowCellValue(e.RowHandle, e.Column.Name))
+                Dim EmpID As String = Convert.ToString(dgvEmp.GetRowCellValue(e.RowHandle, e.Column.Name))
                 Dim dtRow As Object = _Coms.GetRowByKeyValue(EmpID)
                 If dtRow Is Nothing Then Exit Sub
                 Select Case e.Column.Name
@@ -326,7 +326,7 @@ Public Class HT_frmTimeAbs
             Case Is = "HalfID" 'ComboX
                 Dim _Coms As Libs.JS_ComboX = TryCast(dgvEmp.Columns(e.Column.Name).ColumnEdit, Libs.JS_ComboX)
                 If _Coms Is Nothing Then Exit Sub
-                Dim Values As String = CStr(dgvEmp.GetRowCellValue(e.RowHandle, e.Column.Name))
+                Dim Values As String = Convert.ToString(dgvEmp.GetRowCellValue(e.RowHandle, e.Column.Name))
                 Dim dtRow As Object = _Coms.GetDataSourceRowByKeyValue(Values)
                 If dtRow Is Nothing Then Exit Sub
                 With iRow

@@ -261,7 +261,7 @@ Public Class HT_frmTimeBonus
             Case "EmpID", "ShiftID"
                 Dim slkEmp As JS_SearchX = TryCast(dgvEmp.Columns(e.Column.Name).ColumnEdit, JS_SearchX)
                 If slkEmp Is Nothing Then Exit Sub
-                Dim s As String = dgvEmp.GetRowCellValue(e.RowHandle, e.Column.Name)
+                Dim s As String = Convert.ToString(dgvEmp.GetRowCellValue(e.RowHandle, e.Column.Name))
                 Dim row As Object = slkEmp.GetRowByKeyValue(s)
                 If row Is Nothing Then Exit Sub
                 Select Case e.Column.Name

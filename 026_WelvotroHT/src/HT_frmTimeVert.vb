@@ -331,7 +331,7 @@ Public Class HT_frmTimeVert
                 Dim _slk As JS_SearchX = TryCast(dgvEmp.Columns(e.Column.Name).ColumnEdit, JS_SearchX)
                 If _slk Is Nothing Then Exit Sub
 
-                Dim value As String = dgvEmp.GetRowCellValue(e.RowHandle, e.Column.Name)
+                Dim value As String = Convert.ToString(dgvEmp.GetRowCellValue(e.RowHandle, e.Column.Name))
                 Dim _Row As Object = _slk.GetRowByKeyValue(value)
                 ' If the typed key is not found in the lookup, the dependent columns keep their
                 ' old values.
