@@ -364,8 +364,8 @@ Public Class HT_frmItemGroup1
 			.Layout()
 		End With
 		With dgvEmp
-			.OptionsBehavior.AllowAddRows = False
-			.OptionsBehavior.AllowDeleteRows = False
+			.OptionsBehavior.AllowAddRows = DefaultBoolean.False
+			.OptionsBehavior.AllowDeleteRows = DefaultBoolean.False
 			.OptionsBehavior.EditingMode = GridEditingMode.Inplace
 			.OptionsBehavior.EditorShowMode = EditorShowMode.Default
 			.OptionsSelection.MultiSelect = True

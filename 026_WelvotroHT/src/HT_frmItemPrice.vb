@@ -160,8 +160,8 @@ Public Class HT_frmItemPrice
         End With
         '------------------------------------------------
         With dgvItem
-            .OptionsBehavior.AllowAddRows = False
-            .OptionsBehavior.AllowDeleteRows = False
+            .OptionsBehavior.AllowAddRows = DefaultBoolean.False
+            .OptionsBehavior.AllowDeleteRows = DefaultBoolean.False
             .OptionsBehavior.EditingMode = DevExpress.XtraGrid.Views.Grid.GridEditingMode.Inplace
             .OptionsBehavior.EditorShowMode = DevExpress.Utils.EditorShowMode.Default
             .OptionsSelection.MultiSelect = True
@@ -325,8 +325,8 @@ Public Class HT_frmItemPrice
         End With
         '------------------------------------------------
         With dgvEmp
-            .OptionsBehavior.AllowAddRows = False
-            .OptionsBehavior.AllowDeleteRows = False
+            .OptionsBehavior.AllowAddRows = DefaultBoolean.False
+            .OptionsBehavior.AllowDeleteRows = DefaultBoolean.False
             .OptionsBehavior.EditingMode = DevExpress.XtraGrid.Views.Grid.GridEditingMode.Inplace
             .OptionsBehavior.EditorShowMode = DevExpress.Utils.EditorShowMode.Default
             .OptionsSelection.MultiSelect = True
