@@ -472,6 +472,7 @@ Public Class HT_frmTimeVert
 
         Select Case e.Column.Name
             Case "WorkDate"
+                If Not IsDate(row.Item("WorkDate")) Then Exit Sub
                 If DatePart(DateInterval.Weekday, CDate(row.Item("WorkDate"))) = vbSunday Then
                     e.Appearance.BackColor = Color.DarkGray
                     e.Appearance.BackColor2 = Color.DarkGray
