@@ -719,6 +719,14 @@ Public Class HT_frmItemGroup2
         End With
         flpTools.Options.CloseOnOuterClick = True
     End Sub
+	Private Sub ItemDelEmptyRows()
+		' Removes only the rows with neither SeriesID nor ItemID: a row holds one or the other.
+		For i As Integer = List.ItemData.Rows.Count - 1 To 0 Step -1
+			Dim oRow = List.ItemData.Rows(i)
+			If oRow.RowState = DataRowState.Deleted Then Continue For
+			If JS_IsNull(oRow("SeriesID"), "").Equals("") AndAlso JS_IsNull(oRow("ItemID"), "").Equals("") Then List.ItemData.Rows.Remove(oRow)
+		Next
+	End Sub
     Private Sub btnSeries_Click(sender As Object, e As EventArgs) Handles btnSeries.Click
 		'   Chọn dòng sản phẩm
 		If Not BefSave(1) Then Exit Sub
@@ -731,7 +739,7 @@ Public Class HT_frmItemGroup2
 			.Listed.IsMultiSelect = True
 
 			If .ShowDialog() = DialogResult.OK Then
-				JS_Data.JS_DelRow(List.ItemData, "SeriesID", "", 4)
+				ItemDelEmptyRows()
 				For Each wRow As DataRow In .Listed.DataSaved.Rows
 					List.ItemNew()
 					' The value is set through the grid, not the DataRow, so CellValueChanged
@@ -740,7 +748,7 @@ Public Class HT_frmItemGroup2
 					' StatusChanged clears sorting and filters on every status change.
 					dgvItem.SetRowCellValue(List.ItemData.Rows.Count - 1, "SeriesID", wRow("PrintID"))
 				Next
-				JS_Data.JS_DelRow(List.ItemData, "SeriesID", "", 4)
+				ItemDelEmptyRows()
 			End If
 
 		End With
@@ -768,7 +776,7 @@ Public Class HT_frmItemGroup2
 					' CellValueChanged fills ItemName1 and UMID from UMID1.
 					dgvItem.SetRowCellValue(List.ItemData.Rows.Count - 1, "ItemID", arrCode(i))
 				Next
-				JS_Data.JS_DelRow(List.ItemData, "ItemID", "", 4)
+				ItemDelEmptyRows()
 				tabDetail.SelectedTabPage = pageDetail
 			End If
 		End With
