@@ -105,6 +105,7 @@ Public Class HT_rptBase
             End With
             If DataFR IsNot Nothing Then bReturn = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
         Return bReturn
     End Function
