@@ -781,6 +781,41 @@ Public Class HTTests
             Assert.Equal(code & ":HTTS/,HTTS/HTTI", code & ":" & String.Join(",", lines.Rows.Cast(Of DataRow)().Select(Function(r) r("SeriesID") & "/" & r("ItemID")).OrderBy(Function(x) x)))
         Next
     End Sub
+    ' HT24's and HT25's series picker keeps the item lines entered before it (a line holds a series or an item).
+    <Fact>
+    Public Sub ItemGroupPickers_KeepTheItemLinesWhenSeriesArePicked()
+        Rows()
+        Exec("INSERT INTO CL_tblItemList (ItemID, ItemName1, SeriesID) VALUES ('HTTI', 'Hàng thử', 'HTTS') ON DUPLICATE KEY UPDATE IsLocked = 0, iItem = 0")
+        Exec("INSERT INTO CL_tblItemSeries (SeriesID, SeriesName1) VALUES ('HTTS', 'Dòng thử') ON DUPLICATE KEY UPDATE IsLocked = 0")
+        For Each code In {"HT24", "HT25"}
+            Dim sc = Session.Open(code)
+            Session.Press(sc, "btnAdd")
+            Session.Enter(sc, "slkDepartID", "HTTD")
+            If code = "HT25" Then Session.Enter(sc, "cmbPeriodID", JS_PeriodID)
+            For Each pick In {("btnItem", "HTTI"), ("btnSeries", "HTTS")}
+                Dim work As Action(Of Form) = Sub(f)
+                               Session.Find(Of JS_FindBar)(f, "JS_FindBar1").Find()
+                               Dim list = Session.Find(Of GridView)(f, "dgvList")
+                               list.SelectRow(Enumerable.Range(0, list.RowCount).Single(Function(i) CStr(list.GetRowCellValue(i, "PrintID")) = pick.Item2))
+                               Session.Press(f, "btnSave")
+                           End Sub
+                If pick.Item1 = "btnItem" Then OnDialog(Of Welvotro.AP.AP_frmItemMulti)(work, Sub() Click(sc, pick.Item1)) Else OnDialog(Of Welvotro.AP.AP_frmPrintList)(work, Sub() Click(sc, pick.Item1))
+            Next
+            Dim lines = Session.Find(Of HT.HT_clsItemGroup)(sc, "List").ItemData.Rows.Cast(Of DataRow)()
+            Assert.Equal(code & ":/HTTI,HTTS/", code & ":" & String.Join(",", lines.Select(Function(r) r("SeriesID") & "/" & r("ItemID")).OrderBy(Function(x) x)))
+        Next
+    End Sub
+
+    ' HTS's night-hours button counts from the night's start to its end: 01:00 to 05:00 is 4 hours.
+    <Fact>
+    Public Sub ShiftList_NightHoursRunFromTheNightsStartToItsEnd()
+        Dim screen = Session.Open("HTS")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "tmONTime1", Today.AddHours(1))
+        Session.Enter(screen, "tmONTime2", Today.AddHours(5))
+        Session.Press(screen, "btnON")
+        Assert.Equal(4D, Session.Find(Of JS_CalcEdit)(screen, "nudONhour").Value)
+    End Sub
     ' HT25's shift picker lists the shifts in use (HT41) and the one picked comes onto the sheet's shifts with its name.
     <Fact>
     Public Sub ItemGroup2ShiftPicker_PutsThePickedShiftOnTheSheet()
