@@ -338,8 +338,8 @@ Out:
         With dgbItem
             .DeliLocked = 1
             ' Users cannot add or delete rows in the grid itself. Lines come only from ItemAdd.
-            .OptionsBehavior.AllowAddRows = False
-            .OptionsBehavior.AllowDeleteRows = False
+            .OptionsBehavior.AllowAddRows = DevExpress.Utils.DefaultBoolean.False
+            .OptionsBehavior.AllowDeleteRows = DevExpress.Utils.DefaultBoolean.False
             .OptionsBehavior.EditingMode = GridEditingMode.Inplace
             .OptionsBehavior.EditorShowMode = DevExpress.Utils.EditorShowMode.Default
             .OptionsSelection.MultiSelect = True

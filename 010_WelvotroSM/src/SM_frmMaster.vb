@@ -226,8 +226,8 @@ L1:
 
         With dgvItem
             .DeliLocked = 1
-            .OptionsBehavior.AllowAddRows = False
-            .OptionsBehavior.AllowDeleteRows = False
+            .OptionsBehavior.AllowAddRows = DevExpress.Utils.DefaultBoolean.False
+            .OptionsBehavior.AllowDeleteRows = DevExpress.Utils.DefaultBoolean.False
             .OptionsBehavior.EditingMode = DevExpress.XtraGrid.Views.Grid.GridEditingMode.Inplace
             .OptionsBehavior.EditorShowMode = DevExpress.Utils.EditorShowMode.Default
 
@@ -375,8 +375,8 @@ L0:
         End With
 
         With dgvPattern
-            .OptionsBehavior.AllowAddRows = False
-            .OptionsBehavior.AllowDeleteRows = False
+            .OptionsBehavior.AllowAddRows = DevExpress.Utils.DefaultBoolean.False
+            .OptionsBehavior.AllowDeleteRows = DevExpress.Utils.DefaultBoolean.False
             .OptionsBehavior.EditingMode = DevExpress.XtraGrid.Views.Grid.GridEditingMode.Inplace
             .OptionsBehavior.EditorShowMode = DevExpress.Utils.EditorShowMode.Default
 

@@ -264,8 +264,8 @@ ExitCancel:
 
         With dgvCom
             ' Commission rows cannot be added or deleted directly in this grid.
-            .OptionsBehavior.AllowAddRows = False
-            .OptionsBehavior.AllowDeleteRows = False
+            .OptionsBehavior.AllowAddRows = DevExpress.Utils.DefaultBoolean.False
+            .OptionsBehavior.AllowDeleteRows = DevExpress.Utils.DefaultBoolean.False
             .OptionsBehavior.EditingMode = DevExpress.XtraGrid.Views.Grid.GridEditingMode.Inplace
             .OptionsBehavior.EditorShowMode = DevExpress.Utils.EditorShowMode.Default
 

@@ -116,8 +116,8 @@ EndCheck:
         ' THUỘC TÍNH CHO BẢNG CHI TIẾT
         With dgvItem
             .DeliLocked = 1
-            .OptionsBehavior.AllowAddRows = False
-            .OptionsBehavior.AllowDeleteRows = False
+            .OptionsBehavior.AllowAddRows = DevExpress.Utils.DefaultBoolean.False
+            .OptionsBehavior.AllowDeleteRows = DevExpress.Utils.DefaultBoolean.False
             .OptionsBehavior.EditingMode = DevExpress.XtraGrid.Views.Grid.GridEditingMode.Inplace
             .OptionsBehavior.EditorShowMode = DevExpress.Utils.EditorShowMode.Default
             .OptionsSelection.MultiSelect = True ' Cho phép chọn nhiều dòng

@@ -20,8 +20,8 @@ Partial Public Class CB_frmRequire
         _o = Nothing
         With dgvDetail
             .DeliLocked = 1
-            CType(.OptionsBehavior, DevExpress.XtraGrid.Views.Base.ColumnViewOptionsBehavior).AllowAddRows = False
-            CType(.OptionsBehavior, DevExpress.XtraGrid.Views.Base.ColumnViewOptionsBehavior).AllowDeleteRows = False
+            CType(.OptionsBehavior, DevExpress.XtraGrid.Views.Base.ColumnViewOptionsBehavior).AllowAddRows = DevExpress.Utils.DefaultBoolean.False
+            CType(.OptionsBehavior, DevExpress.XtraGrid.Views.Base.ColumnViewOptionsBehavior).AllowDeleteRows = DevExpress.Utils.DefaultBoolean.False
             .OptionsBehavior.EditingMode = DevExpress.XtraGrid.Views.Grid.GridEditingMode.Inplace
             CType(.OptionsBehavior, DevExpress.XtraGrid.Views.Base.ColumnViewOptionsBehavior).EditorShowMode = DevExpress.Utils.EditorShowMode.Default
             CType(.OptionsSelection, DevExpress.XtraGrid.Views.Base.ColumnViewOptionsSelection).MultiSelect = True
@@ -241,8 +241,8 @@ Partial Public Class CB_frmRequire
         _o = Nothing
         With dgvVat
             .DeliLocked = 1
-            CType(.OptionsBehavior, DevExpress.XtraGrid.Views.Base.ColumnViewOptionsBehavior).AllowAddRows = False
-            CType(.OptionsBehavior, DevExpress.XtraGrid.Views.Base.ColumnViewOptionsBehavior).AllowDeleteRows = False
+            CType(.OptionsBehavior, DevExpress.XtraGrid.Views.Base.ColumnViewOptionsBehavior).AllowAddRows = DevExpress.Utils.DefaultBoolean.False
+            CType(.OptionsBehavior, DevExpress.XtraGrid.Views.Base.ColumnViewOptionsBehavior).AllowDeleteRows = DevExpress.Utils.DefaultBoolean.False
             .OptionsBehavior.EditingMode = DevExpress.XtraGrid.Views.Grid.GridEditingMode.Inplace
             CType(.OptionsBehavior, DevExpress.XtraGrid.Views.Base.ColumnViewOptionsBehavior).EditorShowMode = DevExpress.Utils.EditorShowMode.Default
             CType(.OptionsSelection, DevExpress.XtraGrid.Views.Base.ColumnViewOptionsSelection).MultiSelect = True

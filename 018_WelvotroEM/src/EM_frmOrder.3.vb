@@ -155,8 +155,8 @@ Partial Public Class EM_frmOrder : Inherits JS_Form
         With dgvItem
             ' New rows come only from ItemAddRow. Sorting is off so the last visible row is the
             ' last data row, which ItemAddRow relies on.
-            .OptionsBehavior.AllowAddRows = False
-            .OptionsBehavior.AllowDeleteRows = False
+            .OptionsBehavior.AllowAddRows = DevExpress.Utils.DefaultBoolean.False
+            .OptionsBehavior.AllowDeleteRows = DevExpress.Utils.DefaultBoolean.False
             .OptionsBehavior.EditingMode = GridEditingMode.Inplace
             .OptionsBehavior.EditorShowMode = EditorShowMode.Default
             .OptionsSelection.MultiSelect = True
@@ -309,8 +309,8 @@ Partial Public Class EM_frmOrder : Inherits JS_Form
             .Layout()
         End With
         With dgvMac
-            .OptionsBehavior.AllowAddRows = False
-            .OptionsBehavior.AllowDeleteRows = False
+            .OptionsBehavior.AllowAddRows = DevExpress.Utils.DefaultBoolean.False
+            .OptionsBehavior.AllowDeleteRows = DevExpress.Utils.DefaultBoolean.False
             .OptionsBehavior.EditingMode = GridEditingMode.Inplace
             .OptionsBehavior.EditorShowMode = EditorShowMode.Default
             .OptionsSelection.MultiSelect = True
