@@ -300,7 +300,7 @@ Public Class MM_rpt89Trial : Inherits JS_Form
             ' This local MenuAllow hides the form's own member within this block.
             Dim MenuAllow As New JS_MenuAllow
             With MenuAllow
-                Select Case e.Column.Name
+                Select Case e.Column.FieldName
                     Case "SOID"
                         .MenuID = "SO"
                         .EntryID = dgbGrid.GetRowCellValue(e.RowHandle, "SOID")

@@ -319,7 +319,7 @@ Public Class MM_rptMOListME
         If e.RowHandle >= 0 Then
             Dim objMenu As New JS_MenuAllow
             With objMenu
-                Select Case e.Column.Name
+                Select Case e.Column.FieldName
                     Case "SOID"
                         .MenuID = "SO"
                         .EntryID = dgbGrid.GetRowCellValue(e.RowHandle, "SOID")

@@ -283,7 +283,7 @@ Public Class MM_rptMOListMF
             ' The clicked column decides which document opens. MOID opens the menu named by the
             ' row's TransID. Any other column opens the row's document through TransGA and
             ' DocumentID.
-            Select Case e.Column.Name
+            Select Case e.Column.FieldName
                 Case "SOID"
                     .MenuID = "SO"
                     .EntryID = dgbGrid.GetRowCellValue(e.RowHandle, "SOID")

@@ -379,7 +379,7 @@ Public Class MM_rptMOListMU : Inherits JS_Form
             Dim oMenu As New JS_MenuAllow
             With oMenu
                 ' Option Compare Text makes these column-name matches case-insensitive.
-                Select Case e.Column.Name
+                Select Case e.Column.FieldName
                     Case "SOID"
                         .MenuID = "SO"
                         .EntryID = dgbGrid.GetRowCellValue(e.RowHandle, "SOID")

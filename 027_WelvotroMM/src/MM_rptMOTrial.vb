@@ -330,7 +330,7 @@ Public Class MM_rptMOTrial
         ' drill-down.
         Dim MenuAllow As New JS_MenuAllow
 
-        Select Case e.Column.Name
+        Select Case e.Column.FieldName
             Case "SOID"
                 MenuAllow.MenuID = "SO"
                 MenuAllow.EntryID = dgbGrid.GetRowCellValue(e.RowHandle, "SOID")

@@ -313,7 +313,7 @@ Public Class MM_rptMOTrialF
             ' The switch uses the column's Name. The SOID and MPID columns open the sales order or
             ' plan, and every other column opens the row's own document, using TransID as the
             ' menu.
-            Select Case e.Column.Name
+            Select Case e.Column.FieldName
                 Case "SOID"
                     .MenuID = "SO"
                     .EntryID = dgbGrid.GetRowCellValue(e.RowHandle, "SOID")

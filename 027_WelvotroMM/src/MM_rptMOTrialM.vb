@@ -378,7 +378,7 @@ Public Class MM_rptMOTrialM
             With pMenu
                 ' Under Option Compare Text these column-name matches are case-insensitive. Any
                 ' other column opens the order itself, using the row's TransID as the menu.
-                Select Case e.Column.Name
+                Select Case e.Column.FieldName
                     Case "SOID"
                         .MenuID = "SO"
                         .EntryID = dgbGrid.GetRowCellValue(e.RowHandle, "SOID")

@@ -362,7 +362,7 @@ Public Class MM_rptMOschd
         If e.RowHandle < 0 Then Exit Sub
         Dim MA As New JS_MenuAllow
         With MA
-            Select Case e.Column.Name
+            Select Case e.Column.FieldName
                 Case "SOID"
                     .MenuID = "SO"
                     .EntryID = CType(dgbGrid.GetRowCellValue(e.RowHandle, "SOID"), String)

@@ -376,7 +376,7 @@ Public Class MM_rptMPProgr
 
         Dim obj As New JS_MenuAllow
         With obj
-            If e.Column.Name.Equals("SOID") Then
+            If e.Column.FieldName.Equals("SOID") Then
                 .MenuID = "SO"
                 .EntryID = dgbGrid1.GetRowCellValue(e.RowHandle, "SOID")
             Else

@@ -336,7 +336,7 @@ Public Class MM_rptMPTrial
         With _MenuAllow
             ' A click in the SOID column opens the sales order. A click in any other column opens
             ' the plan by MPID.
-            If e.Column.Name.Equals("SOID") Then
+            If e.Column.FieldName.Equals("SOID") Then
                 .MenuID = "SO"
                 .EntryID = CStr(dgbGrid.GetRowCellValue(e.RowHandle, "SOID"))
             Else

@@ -288,7 +288,7 @@ Public Class MM_rptMPallocatedO
         If e.Clicks > 1 AndAlso e.RowHandle >= 0 Then
             Dim menu As New JS_MenuAllow
             With menu
-                If e.Column.Name.Equals("SOID") Then
+                If e.Column.FieldName.Equals("SOID") Then
                     .MenuID = "SO"
                     .EntryID = CStr(dgbGrid.GetRowCellValue(e.RowHandle, "SOID"))
                 Else

@@ -286,7 +286,7 @@ Public Class MM_rptMPallocatedR
         With menu
             ' A double-click on the SOID column opens the sales order; any other column opens the
             ' plan from the row's MPID.
-            If Not (e.Column.Name.Equals("SOID")) Then
+            If Not (e.Column.FieldName.Equals("SOID")) Then
                 .MenuID = "MP"
                 .EntryID = dgbGrid.GetRowCellValue(e.RowHandle, "MPID")
             Else

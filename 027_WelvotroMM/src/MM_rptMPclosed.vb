@@ -296,7 +296,7 @@ Public Class MM_rptMPclosed
             If e.RowHandle >= 0 Then
                 Dim MenuCls2 As New JS_MenuAllow
                 With MenuCls2
-                    If e.Column.Name.Equals("SOID") Then
+                    If e.Column.FieldName.Equals("SOID") Then
                         .MenuID = "SO"
                         .EntryID = dgbDetail.GetRowCellValue(e.RowHandle, "SOID")
                     Else

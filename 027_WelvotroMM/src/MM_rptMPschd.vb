@@ -326,7 +326,7 @@ Public Class MM_rptMPschd
         If e.Clicks > 1 AndAlso e.RowHandle >= 0 Then
             Dim menu As New JS_MenuAllow
             With menu
-                If e.Column.Name.Equals("SOID") = True Then
+                If e.Column.FieldName.Equals("SOID") = True Then
                     .MenuID = "SO"
                     .EntryID = dgbGrid.GetRowCellValue(e.RowHandle, "SOID")
                 Else

@@ -324,10 +324,10 @@ Public Class MM_rptMRlogs
         With clsMenu
             ' A click on the SOID or MPID cell opens that order or plan. Any other cell opens the
             ' request, using the row's TransID as the menu.
-            If e.Column.Name.Equals("SOID") Then
+            If e.Column.FieldName.Equals("SOID") Then
                 .MenuID = "SO"
                 .EntryID = dgbGrid.GetRowCellValue(e.RowHandle, "SOID")
-            ElseIf e.Column.Name.Equals("MPID") Then
+            ElseIf e.Column.FieldName.Equals("MPID") Then
                 .MenuID = "MP"
                 .EntryID = dgbGrid.GetRowCellValue(e.RowHandle, "MPID")
             Else

@@ -326,10 +326,10 @@ Public Class MM_rptMRtrial
             If e.RowHandle >= 0 Then
                 MenuL = New Libs.JS_MenuAllow
                 With MenuL
-                    If e.Column.Name.Equals("SOID") Then
+                    If e.Column.FieldName.Equals("SOID") Then
                         .MenuID = "SO"
                         .EntryID = CStr(dgbGrid.GetRowCellValue(e.RowHandle, "SOID"))
-                    ElseIf e.Column.Name.Equals("MPID") Then
+                    ElseIf e.Column.FieldName.Equals("MPID") Then
                         .MenuID = "MP"
                         .EntryID = CStr(dgbGrid.GetRowCellValue(e.RowHandle, "MPID"))
                     Else
