@@ -327,7 +327,7 @@ Public Class MM_rptMPTrial
     Private Sub JS_PrintBar1_ClickPivot(ByVal sender As Object, ByVal e As System.EventArgs) Handles JS_PrintBar1.ClickPivot
         Print(3)
     End Sub
-    Private Sub dgvGrid_RowCellClick(sender As Object, e As DevExpress.XtraGrid.Views.Grid.RowCellClickEventArgs)
+    Private Sub dgvGrid_RowCellClick(sender As Object, e As DevExpress.XtraGrid.Views.Grid.RowCellClickEventArgs) Handles dgbGrid.RowCellClick
         ' Only double-clicks count. Negative row handles are group or special rows with no data
         ' row.
         If e.Clicks <= 1 Then Exit Sub

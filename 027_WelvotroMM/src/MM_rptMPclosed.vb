@@ -290,7 +290,7 @@ Public Class MM_rptMPclosed
     ''' A double-click on the SOID column opens the sales order; a double-click on any other column
     ''' opens the plan from MPID.
     ''' </summary>
-    Private Sub dgvGrid_RowCellClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraGrid.Views.Grid.RowCellClickEventArgs)
+    Private Sub dgvGrid_RowCellClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraGrid.Views.Grid.RowCellClickEventArgs) Handles dgbDetail.RowCellClick
         If e.Clicks > 1 Then
             ' Group rows have negative handles, so they are skipped here.
             If e.RowHandle >= 0 Then

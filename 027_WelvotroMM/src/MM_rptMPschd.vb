@@ -322,7 +322,7 @@ Public Class MM_rptMPschd
         Print(3)
     End Sub
 
-    Private Sub dgvGrid_RowCellClick(sender As Object, e As RowCellClickEventArgs)
+    Private Sub dgvGrid_RowCellClick(sender As Object, e As RowCellClickEventArgs) Handles dgbGrid.RowCellClick
         If e.Clicks > 1 AndAlso e.RowHandle >= 0 Then
             Dim menu As New JS_MenuAllow
             With menu

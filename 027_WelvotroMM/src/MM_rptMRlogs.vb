@@ -314,7 +314,7 @@ Public Class MM_rptMRlogs
     Private Sub ClickPivot(ByVal sender As Object, ByVal e As EventArgs)
         Print(3)
     End Sub
-    Private Sub dgvGrid_RowCellClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraGrid.Views.Grid.RowCellClickEventArgs)
+    Private Sub dgvGrid_RowCellClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraGrid.Views.Grid.RowCellClickEventArgs) Handles dgbGrid.RowCellClick
         ' This acts only on a double-click on a data row. Single clicks and group rows are
         ' ignored.
         If e.Clicks <= 1 Then Exit Sub
