@@ -172,9 +172,10 @@ Public Class MM_rptMOProgr : Inherits Libs.JS_Form
                 RunSP = (dtResult IsNot Nothing)
             End With
 
-            ' An exception leaves ListData as it was and returns False. A Nothing result also
-            ' returns False and leaves ListData as it was.
+            ' An exception is shown, leaves ListData as it was and returns False. A Nothing result
+            ' also returns False and leaves ListData as it was.
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Function

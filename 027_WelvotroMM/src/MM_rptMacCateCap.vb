@@ -81,6 +81,7 @@ Public Class MM_rptMacCateCap
             End With
             Return DataList IsNot Nothing
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
         End Try
     End Function

@@ -152,8 +152,8 @@ Public Class MM_rptMaterialM
         ' Cleared first, so a failed run never leaves the previous result in DataDetail.
         DataDetail = New DataTable
 
-        ' RunSP is False on any exception or a Nothing result. The run then ends with no output
-        ' and no message.
+        ' RunSP is False on any exception or a Nothing result. The run then ends with no output;
+        ' an exception is shown inside RunSP.
         If Not RunSP() Then Return
         Select Case _iReturn
             Case 2
@@ -219,6 +219,7 @@ Public Class MM_rptMaterialM
             End With
             If DataDetail IsNot Nothing Then _Return = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return _Return
     End Function
