@@ -1745,4 +1745,34 @@ Public Class MMTests
         End Using
         Assert.Equal({"CAI 10 90 900"}, Rows("SELECT CONCAT(f.UMID, ' ', ROUND(f.QtyUM), ' ', ROUND(f.CostOM), ' ', ROUND(f.AmtBefVat)) FROM GA_tblEntry e JOIN MM_tblProductF f ON f.MRowID = e.MRowID WHERE e.DocumentID = 'T38OF-1'"))
     End Sub
+
+    ' MM71 as a grid on a request of 30 products: a double-click on its row opens the request on MR.
+    <Fact>
+    Public Sub RequestReport_DoubleClickOpensTheRequest()
+        Items()
+        Exec("REPLACE INTO MM_tblRequire (MRowID, RequireID, RequireDate, TransID, BranchID) VALUES ('T38Q14', 'T38Q-14', CURDATE(), 'MR', '" & JS_BranchID & "')")
+        Exec("REPLACE INTO MM_tblRequireItem (RowID, MRowID, FItemID, QtyUM1) VALUES ('T38I14', 'T38Q14', '" & Product & "', 30)")
+        Dim screen = Session.Open("MM71")
+        Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date1 = Today
+        Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date2 = Today
+        Session.Press(screen, "btnGrid")
+        Dim rows = Session.Find(Of GridView)(screen, "dgbGrid")
+        GetType(GridView).GetMethod("OnRowCellClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).
+            Invoke(rows, {Enumerable.Range(0, rows.RowCount).Single(Function(i) CStr(rows.GetRowCellValue(i, "MRID")) = "T38Q-14"), rows.Columns("MRID"), MouseButtons.Left, 2, Point.Empty})
+        Application.DoEvents()
+        Exec("DELETE FROM MM_tblRequireItem WHERE MRowID = 'T38Q14'")
+        Exec("DELETE FROM MM_tblRequire WHERE MRowID = 'T38Q14'")
+        Assert.Equal("T38Q-14", Session.Find(Of Control)(screen.MdiParent.MdiChildren.OfType(Of MM.MM_frmRequire).Single(), "txtRequireID").Text)
+    End Sub
+
+    ' MM81 as a grid over a period without orders: no rows, and the filter panel stays open to change them.
+    <Fact>
+    Public Sub OrderReport_WithNoRowsKeepsTheFiltersOpen()
+        Dim screen = Session.Open("MM81")
+        Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date1 = Today.AddYears(-9)
+        Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date2 = Today.AddYears(-9)
+        Session.Press(screen, "btnGrid")
+        Assert.Equal(0, Session.Find(Of GridView)(screen, "dgbGrid").RowCount)
+        Assert.Equal(DevExpress.XtraBars.Docking.DockVisibility.Visible, Session.Find(Of DevExpress.XtraBars.Docking.DockPanel)(screen, "DockPanel1").Visibility)
+    End Sub
 End Class
