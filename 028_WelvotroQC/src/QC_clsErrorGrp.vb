@@ -53,7 +53,7 @@ Public Class QC_clsErrorGrp
     End Function
 
     Public Function ListCopy() As DataRow
-        Dim drItem As DataRow = JS_CopyRow(ListData, ListBind.Position)
+        Dim drItem As DataRow = JS_CopyRow(ListData, ListPosition)
 
         With drItem
             ' A copy always starts unlocked, whatever the source row held.

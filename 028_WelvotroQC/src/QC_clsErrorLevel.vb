@@ -46,7 +46,7 @@ Public Class QC_clsErrorLevel
     End Function
 
     Public Function ListCopy() As DataRow
-        Dim Row As DataRow = JS_CopyRow(ListData, ListBind.Position)
+        Dim Row As DataRow = JS_CopyRow(ListData, ListPosition)
         With Row
             ' Copies never keep the lock of the source row.
             .Item("IsLocked") = 0

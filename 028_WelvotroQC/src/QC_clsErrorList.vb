@@ -50,7 +50,7 @@ Public Class QC_clsErrorList
     End Function
 
     Public Function ListCopy() As DataRow
-        Dim Row As DataRow = JS_CopyRow(ListData, ListBind.Position)
+        Dim Row As DataRow = JS_CopyRow(ListData, ListPosition)
         With Row
             ' A copy always starts unlocked, whatever the source row held.
             .Item("IsLocked") = 0

@@ -52,7 +52,7 @@ Public Class QC_clsQCMode
     ''' 复制行
     ''' </summary>
     Public Function ListCopy() As DataRow
-        Dim nRow As DataRow = JS_CopyRow(ListData, ListBind.Position)
+        Dim nRow As DataRow = JS_CopyRow(ListData, ListPosition)
         With nRow
             ' The copied mode always starts unlocked, whatever the source row had.
             .Item("IsLocked") = 0
