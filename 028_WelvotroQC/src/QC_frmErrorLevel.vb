@@ -144,7 +144,7 @@ Public Class QC_frmErrorLevel
     Private Sub JS_ActionBar1_ClickUndo(ByVal Sender As System.Object, ByVal e As System.EventArgs) Handles JS_ActionBar1.ClickUndo
         Select Case iStatus
             Case SV.StatusS.Addn
-                If List.ListCount >= 1 Then
+                If List.ListCount > 1 Then
                     iStatus = SV.StatusS.Bine
                 Else
                     iStatus = SV.StatusS.Empt

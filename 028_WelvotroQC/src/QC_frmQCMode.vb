@@ -152,7 +152,7 @@ Public Class QC_frmQCMode
         Select Case iStatus
             Case 2 ' add
                 ' The new status is chosen before the added row is removed.
-                If List.ListCount >= 1 Then iStatus = 1 Else iStatus = 0
+                If List.ListCount > 1 Then iStatus = 1 Else iStatus = 0
                 List.ListBind.RemoveAt(JS_ActionBar1.Position)
                 List.ListData.AcceptChanges()
 
