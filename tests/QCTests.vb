@@ -316,4 +316,32 @@ Public Class QCTests
         End Using
         Assert.Equal({"0 0"}, Rows("SELECT (SELECT COUNT(*) FROM QC_tblCheck c WHERE c.CheckID = '" & number & "'), (SELECT COUNT(*) FROM QC_tblCheckItem i WHERE i.MRowID <> '' AND i.MRowID NOT IN (SELECT c.MRowID FROM QC_tblCheck c))"))
     End Sub
+    <Fact>
+    Public Sub Check_KeepsAFractionalDefectCountOnItsDefectLine()
+        Dim screen = OnOrder()
+        Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
+        lines.SetRowCellValue(0, "QtyUM1CK", 20D)
+        lines.SetRowCellValue(0, "QtyUM1ER", 2.5D)
+        Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabDetail")
+        tabs.GetType().GetMethod("RaiseHeaderButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(tabs, {tabs.CustomHeaderButtons.Cast(Of Object).Single(Function(b) "Detail".Equals(CObj(b).Tag))})
+        Assert.Equal(2.5D, CDec(Session.Find(Of GridView)(screen, "dgvDetail").GetRowCellValue(0, "iErrorCK")))
+    End Sub
+
+    <Fact>
+    Public Sub Check_AddingADefectCodeFromItsComboOpensTheDefectList()
+        Dim combo As Object = Session.Find(Of GridView)(Session.Open("QC"), "dgvDetail").Columns("ErrorID").ColumnEdit
+        OnDialog(Of JS_Form)(Sub(f) Assert.IsType(Of Welvotro.QC.QC_frmErrorList)(f),
+                             Sub() combo.GetType().GetMethod("Me_KeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(combo, {Nothing, New KeyEventArgs(Keys.F2)}))
+    End Sub
+
+    <Fact>
+    Public Sub Standard_UndoingTheAddOnAnEmptyListLeavesNoRowToShow()
+        Exec("DELETE FROM QC_tblStandard")
+        Dim screen = Session.Open("QCS")
+        Session.Press(screen, "btnAdd")
+        Using Session.Answer(DialogResult.Yes)
+            Session.Press(screen, "btnUndo")
+        End Using
+        Assert.Equal(0, CInt(CType(screen, JS_Form).iStatus))
+    End Sub
 End Class
