@@ -640,9 +640,9 @@ Public Class YP_frmItemSheet2
         ' Zero width hides the id box but keeps its binding. Its TextChanged is what follows the
         ' current record.
         txtMRowID.Width = 0
-        ' ClickBef is attached to save, edit-before and delete-before. The edit and delete
-        ' handlers below exit when it has tagged the sender "Deny".
-        AddHandler JS_ActionBar1.ClickSave, AddressOf ClickBef
+        ' ClickBef is attached to save-before, edit-before and delete-before. The action bar stops
+        ' the save, and the edit and delete handlers below exit, when it has tagged the sender "Deny".
+        AddHandler JS_ActionBar1.ClickSaveBef, AddressOf ClickBef
         AddHandler JS_ActionBar1.ClickEditBef, AddressOf ClickBef
         AddHandler JS_ActionBar1.ClickDelBef, AddressOf ClickBef
         JS_ActionBar1.MenuItemAdd("btnAdd", "mnuCopy", "Sao chép (Ctrl+N)", "Copy", My.Resources.Notes2)
