@@ -798,9 +798,9 @@ Public Class YP_frmItemSheet2
     Private Sub JS_ActionBar1_ClickUndo(Sender As Object, e As EventArgs) Handles JS_ActionBar1.ClickUndo
         Select Case iStatus
             ' Undoing an add drops the new record. Status goes to 1 if records remain and to 0 if
-            ' none do.
+            ' none do; the count still holds the new record.
             Case 2
-                If List.ListCount >= 1 Then
+                If List.ListCount > 1 Then
                     iStatus = 1
                 Else
                     iStatus = 0
