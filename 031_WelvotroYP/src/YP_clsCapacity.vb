@@ -5,7 +5,7 @@ Public Class YP_clsCapacity
     Public Property ListData As DataTable
     Public Property ListBind As BindingSource = New BindingSource
     ''' <summary>
-    ''' On failure the exception is swallowed and ListData and ListBind keep the previous table.
+    ''' On failure the exception is rethrown and ListData and ListBind keep the previous table.
     ''' </summary>
     Public Sub ListLoad()
         Try
@@ -18,6 +18,7 @@ Public Class YP_clsCapacity
             End With
             ListBind.DataSource = ListData
         Catch Ex As Exception
+            Throw
         End Try
     End Sub
 
@@ -33,6 +34,7 @@ Public Class YP_clsCapacity
             End With
             ListBind.DataSource = ListData
         Catch Ex As Exception
+            Throw
         End Try
     End Sub
     Public Function ListDel() As Boolean
