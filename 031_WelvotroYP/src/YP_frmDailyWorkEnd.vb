@@ -593,7 +593,7 @@ Public Class YP_frmDailyWorkEnd
 
         Dim row As DataRow
         row = dgbItem.GetDataRow(e.RowHandle)
-        Dim dlg As New SS.SS_frmScaleEnded
+        Using dlg As New SS.SS_frmScaleEnded
         With dlg
             .List.PackageRow = row
             .List.BranchID = JS_BranchID
@@ -609,5 +609,6 @@ Public Class YP_frmDailyWorkEnd
 
             If .ShowDialog = DialogResult.OK Then ItemLoad()
         End With
+        End Using
     End Sub
 End Class

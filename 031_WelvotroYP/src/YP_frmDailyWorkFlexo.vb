@@ -446,7 +446,7 @@ jsNew:
                     .DataFunc = "Like"
                     .DataValue = slkDepartID.Text
                 End With
-                Dim fat As New AP_frmPrintList
+                Using fat As New AP_frmPrintList
                 With fat
                     .FindDefault.Add(DepartFind)
                     .IsFindWhenOpen = True
@@ -475,8 +475,9 @@ jsNew:
                     tabGrid.SelectedTabPage = page2
 jsFat:
                 End With
+                End Using
             Case "Excel"
-                Dim ex As New AP_ImportExcel With {.Excel = "YPWEE.xlsx"}
+                Using ex As New AP_ImportExcel With {.Excel = "YPWEE.xlsx"}
                 If ex.ShowDialog <> DialogResult.OK Then Return
                 JS_WaitFormShow()
                 If Not Work.WorkEmp.EmpExcel Then
@@ -487,6 +488,7 @@ jsFat:
                 JS_WaitFormClose()
 
                 tabGrid.SelectedTabPage = page2
+                End Using
             Case "IV"
                 ' Every row's produced quantities are overwritten with the MF values, so
                 ' quantities typed by hand are replaced.

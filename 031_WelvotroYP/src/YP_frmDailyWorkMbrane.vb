@@ -393,7 +393,8 @@ Public Class YP_frmDailyWorkMbrane
                 ' The picker opens pre-filtered to employees whose department is like the selected
                 ' one.
                 Dim iFind As New Libs.JS_Find With {.DataField = "DepartID3", .DataFunc = "Like", .DataValue = slkDepartID.Text}
-                With New AP.AP_frmPrintList
+                Using frm As New AP.AP_frmPrintList
+                With frm
                     .FindDefault.Add(iFind)
                     .IsFindWhenOpen = True
                     .Listed.IsMultiSelect = True
@@ -420,8 +421,10 @@ Public Class YP_frmDailyWorkMbrane
                         tabGrid.SelectedTabPage = page2
                     End If
                 End With
+                End Using
             Case "Excel"
-                With New Libs.AP_ImportExcel With {.Excel = "YPWEE.xlsx"}
+                Using frm As New Libs.AP_ImportExcel With {.Excel = "YPWEE.xlsx"}
+                With frm
                     If .ShowDialog = DialogResult.OK Then
                         Libs.JS_Funs.JS_WaitFormShow()
                         If Work.WorkEmp.EmpExcel() = False Then
@@ -433,6 +436,7 @@ Public Class YP_frmDailyWorkMbrane
                         tabGrid.SelectedTabPage = page2
                     End If
                 End With
+                End Using
             Case "IV"
                 For Each row1 As DataRow In Work.ItemData.Rows
                     ' Produced quantities are overwritten from the MF columns for every item row,

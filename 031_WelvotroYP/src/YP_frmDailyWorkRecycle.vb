@@ -475,7 +475,7 @@ Public Class YP_frmDailyWorkRecycle
                 .DataValue = slkDepartID.Text
             End With
 
-            Dim objList As New AP.AP_frmPrintList
+            Using objList As New AP.AP_frmPrintList
             With objList
                 .FindDefault.Add(objFind)
                 .IsFindWhenOpen = True
@@ -504,9 +504,10 @@ Public Class YP_frmDailyWorkRecycle
                 Next
                 tabGrid.SelectedTabPage = page2
             End With
+            End Using
 GoTiep:
         ElseIf tag = "Excel" Then
-            Dim objList As New Libs.AP_ImportExcel With {.Excel = "YPWEE.xlsx"}
+            Using objList As New Libs.AP_ImportExcel With {.Excel = "YPWEE.xlsx"}
             With objList
                 If .ShowDialog <> DialogResult.OK Then Exit Sub
                 JS_WaitFormShow()
@@ -518,6 +519,7 @@ GoTiep:
                 JS_WaitFormClose()
                 tabGrid.SelectedTabPage = page2
             End With
+            End Using
 
         ElseIf tag = "IV" Then  'cap nhap thanh pham
             ' Every item row takes its MF quantities as received quantities, and payroll

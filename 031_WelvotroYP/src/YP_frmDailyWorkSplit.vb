@@ -528,9 +528,11 @@ Public Class YP_frmDailyWorkSplit
                 Case "Excel"
                     ' Excel import runs only in status 1, which is view mode with rows loaded.
                     If iStatus <> 1 Then Exit Sub
-                    With New Libs.AP_ImportExcel() With {.Excel = "YPSE.xlsx"}
+                    Using frm As New Libs.AP_ImportExcel() With {.Excel = "YPSE.xlsx"}
+                    With frm
                         If .ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
                     End With
+                    End Using
                     JS_WaitFormShow()
                     ' The wait form is also closed on the failure path, so it is never left open.
                     If Not Work.ItemExcel() Then JS_WaitFormClose() : Exit Sub

@@ -336,7 +336,7 @@ Public Class YP_frmDailyWorkWeave
         With e.Button
             Select Case .Tag
                 Case "Excel"
-                    Dim Excel As New Libs.AP_ImportExcel With {.Excel = "YPWE.xlsx"}
+                    Using Excel As New Libs.AP_ImportExcel With {.Excel = "YPWE.xlsx"}
                     If Excel.ShowDialog = Windows.Forms.DialogResult.OK Then
                         Libs.JS_Funs.JS_WaitFormShow()
                         If Work.ItemExcel() = False Then
@@ -360,6 +360,7 @@ Public Class YP_frmDailyWorkWeave
                         iStatus = 3
                         Libs.JS_Funs.JS_WaitFormClose()
                     End If
+                    End Using
                 Case "IV"
                     For Each Row As DataRow In Work.ItemData.Rows
                         Row.Item("QtyUM1SS") = Row.Item("QtyUM1IV")
@@ -462,7 +463,7 @@ Public Class YP_frmDailyWorkWeave
         Dim ColumnList() As String = {"QtyUM1EB", "QtyUM2EB"}
         If Not ColumnList.Contains(e.Column.Name) Then Exit Sub
         '----------------------------------------------------------------------------------------------
-        Dim frm As SS.SS_frmScaleWeave = New SS.SS_frmScaleWeave()
+        Using frm As SS.SS_frmScaleWeave = New SS.SS_frmScaleWeave()
         With frm
             .List.WeaveRow = dgbItem.GetDataRow(e.RowHandle)
             .List.ShiftSub = optShift.EditValue
@@ -473,5 +474,6 @@ Public Class YP_frmDailyWorkWeave
 
             End If
         End With
+        End Using
     End Sub
 End Class

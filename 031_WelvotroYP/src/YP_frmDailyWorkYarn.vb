@@ -435,7 +435,7 @@ Public Class YP_frmDailyWorkYarn
                 .DataValue = slkDepartID.Text
             End With
 
-            Dim vListed As New AP.AP_frmPrintList
+            Using vListed As New AP.AP_frmPrintList
             With vListed
                 .FindDefault.Add(vFind)
                 .IsFindWhenOpen = True
@@ -458,14 +458,16 @@ Public Class YP_frmDailyWorkYarn
                     Work.WorkEmp.EmpData.Rows.Add(NewRow)
                 Next
             End With
+            End Using
         ElseIf vTag = "Excel" Then
             tabGrid.SelectedTabPage = page2
-            Dim vImportExcel As New Libs.AP_ImportExcel With {.Excel = "YPWEE.xlsx"}
+            Using vImportExcel As New Libs.AP_ImportExcel With {.Excel = "YPWEE.xlsx"}
             If vImportExcel.ShowDialog() <> DialogResult.OK Then Return
             Libs.JS_Funs.JS_WaitFormShow()
             If Not Work.WorkEmp.EmpExcel Then Libs.JS_Funs.JS_WaitFormClose() : Return
             dgcEmp.DataSource = Work.WorkEmp.EmpData
             Libs.JS_Funs.JS_WaitFormClose()
+            End Using
         ElseIf vTag = "IV" Then
             tabGrid.SelectedTabPage = page1
             For Each Rows As DataRow In Work.ItemData.Rows
