@@ -352,10 +352,13 @@ Public Class YP_frmDailyWorkEnd
 
     End Function
 
+    Private bItemLoaded As Boolean = False
     Private Sub ItemLoad()
+        bItemLoaded = False
         If BefLoad() = False Then Return
         If ScheGet() = False Then Return
         If Work.ItemLoad() = False Then Return
+        bItemLoaded = True
         dgcItem.DataSource = Work.ItemData
         dgbItem.ExpandAllGroups()
 
@@ -403,6 +406,7 @@ Public Class YP_frmDailyWorkEnd
             Return
         End If
         Me.ItemLoad()
+        If Not bItemLoaded Then Return
         iStatus = 3
     End Sub
     Private Sub ClickDel(sender As Object, e As EventArgs)

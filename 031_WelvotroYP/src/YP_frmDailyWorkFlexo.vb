@@ -291,12 +291,15 @@ Public Class YP_frmDailyWorkFlexo
         End With
         Return True
     End Function
+    Private bItemLoaded As Boolean = False
     Private Sub ItemLoad()
+        bItemLoaded = False
         If Not BefLoad() Then Return
         If Not ScheGet() Then Return
 
         If Not Work.ItemLoad() Then Return
         If Not Work.WorkEmp.EmpLoad() Then Return
+        bItemLoaded = True
         dgcItem.DataSource = Work.ItemData
         dgbItem.ExpandAllGroups()
 
@@ -353,6 +356,7 @@ jsNew:
             JS_ActionBar1.MsgSet = "Anh/Chị chưa click: Đọc dữ liệu."
         Else
             ItemLoad()
+            If Not bItemLoaded Then Return
             ' This must come after ItemLoad. Binding the grid raises DataSourceChanged, which
             ' resets iStatus to View or Init, so setting Edit earlier would be overwritten.
             iStatus = EnumStatus.Edit

@@ -253,12 +253,15 @@ Public Class YP_frmDailyWorkMbrane
         End With
         Return True
     End Function
+    Private bItemLoaded As Boolean = False
     Private Sub ItemLoad()
+        bItemLoaded = False
         If BefLoad() = False Then Exit Sub
         If ScheGet() = False Then Exit Sub
         '.. Load item
         If Work.ItemLoad() = False Then Exit Sub
         If Work.WorkEmp.EmpLoad() = False Then Exit Sub
+        bItemLoaded = True
         dgcItem.DataSource = Work.ItemData
         dgbItem.ExpandAllGroups()
         dgcEmp.DataSource = Work.WorkEmp.EmpData
@@ -310,6 +313,7 @@ Public Class YP_frmDailyWorkMbrane
         ' stored data.
         If Work.WorkEmp.Daily.MRowID.Equals("") = False AndAlso Work.ItemData.Rows.Count > 0 Then
             ItemLoad()
+            If Not bItemLoaded Then Return
             iStatus = Libs.JS_Enum.CtrlStatus.Edit
         Else
             JS_ActionBar1.MsgSet = "Anh/Chị chưa click: Đọc dữ liệu."

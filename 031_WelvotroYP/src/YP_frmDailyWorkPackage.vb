@@ -321,10 +321,13 @@ Public Class YP_frmDailyWorkPackage : Inherits JS_Form
         Return True
     End Function
 
+    Private bItemLoaded As Boolean = False
     Private Sub ItemLoad()
+        bItemLoaded = False
         If BefLoad() = False Then Return
         If ScheGet() = False Then Return
         If Work.ItemLoad = False Then Return
+        bItemLoaded = True
         dgcItem.DataSource = Work.ItemData
         dgbItem.ExpandAllGroups()
         If dgbItem.RowCount > 0 Then
@@ -372,6 +375,7 @@ Public Class YP_frmDailyWorkPackage : Inherits JS_Form
         End If
         ' Reloads before switching to edit mode (iStatus 3) so edits start from stored data.
         ItemLoad()
+        If Not bItemLoaded Then Return
         iStatus = 3
     End Sub
 

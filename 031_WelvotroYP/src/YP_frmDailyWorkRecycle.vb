@@ -294,11 +294,13 @@ Public Class YP_frmDailyWorkRecycle
         Return True
     End Function
 
+    Private bItemLoaded As Boolean = False
     ''' <summary>
     ''' Employees are loaded only after items succeed, and both grids are rebound only when both
     ''' loads succeed.
     ''' </summary>
     Private Sub ItemLoad()
+        bItemLoaded = False
         If Not BefLoad() Then Exit Sub
 
         If Not ScheGet() Then Exit Sub
@@ -306,6 +308,7 @@ Public Class YP_frmDailyWorkRecycle
         If Not Work.ItemLoad() Then Exit Sub
         If Not Work.WorkEmp.EmpLoad() Then Exit Sub
 
+        bItemLoaded = True
         dgcItem.DataSource = Work.ItemData
         dgbItem.ExpandAllGroups()
 
@@ -375,6 +378,7 @@ Public Class YP_frmDailyWorkRecycle
         ' reset iStatus to 0 or 1 while it rebinds. Swapping the two lines could leave the grids
         ' read-only.
         ItemLoad()
+        If Not bItemLoaded Then Return
         iStatus = 3
     End Sub
 

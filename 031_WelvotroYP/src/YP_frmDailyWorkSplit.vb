@@ -375,10 +375,13 @@ Public Class YP_frmDailyWorkSplit
             Return True
         End Function
 
+        Private bItemLoaded As Boolean = False
         Private Sub ItemLoad()
+            bItemLoaded = False
             If Not BefLoad() Then Return
             If Not ScheGet() Then Return
             If Not Work.ItemLoad() Then Return
+            bItemLoaded = True
             dgcItem.DataSource = Work.ItemData
             dgbItem.ExpandAllGroups()
             ' The filter panel auto-hides only when rows were actually loaded.
@@ -432,6 +435,7 @@ Public Class YP_frmDailyWorkSplit
             End If
 
             ItemLoad()
+            If Not bItemLoaded Then Return
             ' Status 3 is set after the reload, because the reload's DataSourceChanged resets the
             ' status to 0 or 1.
             iStatus = 3

@@ -230,11 +230,14 @@ Public Class YP_frmDailyWorkWeave
         End With
         Return True
     End Function
+    Private bItemLoaded As Boolean = False
     Private Sub ItemLoad()
+        bItemLoaded = False
         If BefLoad() = False Then Exit Sub
         If ScheGet() = False Then Exit Sub
         If Work.ItemLoad() = False Then Exit Sub
         '-------------------------------------------------
+        bItemLoaded = True
         dgcItem.DataSource = Work.ItemData
         dgbItem.ExpandAllGroups()
         ' Hides the options panel only when something was loaded, leaving it open to change
@@ -276,6 +279,7 @@ Public Class YP_frmDailyWorkWeave
         ' Reloads before switching to edit. The reload sets DataSource, and DataSourceChanged
         ' resets iStatus to 0 or 1, so iStatus = 3 must come after it.
         ItemLoad()
+        If Not bItemLoaded Then Return
         iStatus = 3
     End Sub
     Private Sub ClickDel(sender As Object, e As EventArgs)

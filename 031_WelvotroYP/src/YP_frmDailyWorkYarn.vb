@@ -289,12 +289,15 @@ Public Class YP_frmDailyWorkYarn
         End With
         Return True
     End Function
+    Private bItemLoaded As Boolean = False
     Private Sub ItemLoad()
+        bItemLoaded = False
         If Not BefLoad() Then Return
         If Not YarnGet() Then Return
         If Not Work.ItemLoad() Then Return
         If Not Work.WorkEmp.EmpLoad() Then Return
         ' The grids are bound only after both the items and the staff have loaded.
+        bItemLoaded = True
         dgcItem.DataSource = Work.ItemData
         dgbItem.ExpandAllGroups()
 
@@ -352,6 +355,7 @@ Public Class YP_frmDailyWorkYarn
             Return
         End If
         ItemLoad()
+        If Not bItemLoaded Then Return
         ' Set only after ItemLoad, because rebinding the grid runs dgbItem_DataSourceChanged,
         ' which resets iStatus to 1 or 0; setting it first would be overwritten.
         iStatus = 3
