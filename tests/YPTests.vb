@@ -472,6 +472,32 @@ Public Class YPTests
         Assert.Equal({2.5D, 4D}, {CDec(lines.GetRowCellValue(0, "T01")), CDec(lines.GetRowCellValue(0, "L04"))})
     End Sub
 
+    ' YPYO: a sheet dated on the user's lock date isn't saved.
+    <Fact>
+    Public Sub ItemSheet1_RefusesToSaveOnTheLockDate()
+        Plant()
+        Exec("INSERT IGNORE INTO HR_tblEmpJob (RowID, EmpRowID, DepartID, Date1) VALUES ('YPTJ1', 'YPER1', 'YPD1', '2020-01-01')")
+        JS_dtEmp2 = Nothing
+        Exec("DELETE FROM YP_tblSetup WHERE UserID = 'ADMIN'")
+        Exec("INSERT INTO YP_tblSetup (UserID, LockedDate) VALUES ('ADMIN', CURDATE())")
+        Try
+            Dim screen = Session.Open("YPYO")
+            Session.Press(screen, "btnAdd")
+            Session.Enter(screen, "slkDepartID", "YPD1")
+            Session.Enter(screen, "optShift", "1N1")
+            Dim lines = Session.Find(Of GridView)(screen, "dgbDetail")
+            Click(lines)
+            lines.SetRowCellValue(0, "Emp01ID", "YPE1")
+            lines.SetRowCellValue(0, "SalaUMID", "YKG")
+            lines.SetRowCellValue(0, "SalaQty", 3D)
+            Session.Enter(screen, "txtMemo1", "YPT locked")
+            Session.Press(screen, "btnSave")
+            Assert.Null(Value("SELECT MRowID FROM YP_tblItemSheet WHERE Memo1 = 'YPT locked'"))
+        Finally
+            Exec("DELETE FROM YP_tblSetup WHERE UserID = 'ADMIN'")
+        End Try
+    End Sub
+
     ' YPCP: the wage price sheet's department picker puts the picked department on the sheet's workers page; saved, the sheet
     ' keeps it.
     <Fact>
