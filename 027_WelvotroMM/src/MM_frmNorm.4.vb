@@ -91,7 +91,7 @@ L0:
         If dgvItemM.RowCount > 0 Then
             ' Outside step 1, a blank row is appended only while the last row has focus.
             If (dgvItemM.FocusedRowHandle < (dgvItemM.RowCount - 1)) Then Exit Sub
-            If (JS_IsNull(dgvItemM.GetRowCellValue(dgvItemM.FocusedRowHandle, "MItemID").Equals(""), "")) Then Exit Sub
+            If (JS_IsNull(dgvItemM.GetRowCellValue(dgvItemM.FocusedRowHandle, "MItemID"), "").Equals("")) Then Exit Sub
         End If
 X0:
         Dim Row As DataRow = DetailM.DataNewRow()

@@ -60,7 +60,7 @@ Partial Public Class MM_frmNorm
         dgvItemS.UpdateTotalSummary()
         If dgvItemS.RowCount > 0 Then
             If dgvItemS.FocusedRowHandle < dgvItemS.RowCount - 1 Then Return
-            If JS_IsNull(dgvItemS.GetRowCellValue(dgvItemS.FocusedRowHandle, "SItemID").Equals(""), "") Then Return
+            If JS_IsNull(dgvItemS.GetRowCellValue(dgvItemS.FocusedRowHandle, "SItemID"), "").Equals("") Then Return
         End If
         Dim row As DataRow = DetailS.DataNewRow
     End Sub
@@ -173,7 +173,7 @@ Partial Public Class MM_frmNorm
         dgvItemJ.UpdateTotalSummary()
         If dgvItemJ.RowCount > 0 Then
             If dgvItemJ.FocusedRowHandle < dgvItemJ.RowCount - 1 Then Return
-            If JS_IsNull(dgvItemJ.GetRowCellValue(dgvItemJ.FocusedRowHandle, "StepID").Equals(""), "") Then Return
+            If JS_IsNull(dgvItemJ.GetRowCellValue(dgvItemJ.FocusedRowHandle, "StepID"), "").Equals("") Then Return
         End If
         Dim row As DataRow = DetailJ.DataNewRow
     End Sub

@@ -471,7 +471,7 @@ Done:
         ' Otherwise a row is added only when focus is on the last row.
         If Me.dgvItemF.FocusedRowHandle < Me.dgvItemF.RowCount - 1 Then Exit Sub
 
-        If JS_IsNull(Me.dgvItemF.GetRowCellValue(Me.dgvItemF.FocusedRowHandle, "FItemID").Equals(""), "") Then Exit Sub
+        If JS_IsNull(Me.dgvItemF.GetRowCellValue(Me.dgvItemF.FocusedRowHandle, "FItemID"), "").Equals("") Then Exit Sub
 
 AddRow:
         Dim Row As DataRow = List.ItemFNew()
