@@ -267,7 +267,9 @@ L0:
         tabDetail.SelectedTabPage = pageF
 
 L0:
+        Dim ErrMsg As String = Err.Description
         Libs.JS_Funs.JS_WaitFormClose()
+        If ErrMsg <> "" Then MsgBox(ErrMsg, MsgBoxStyle.Critical, Text)
     End Sub
     Private Sub dgvItemM_MenuClick(sender As Object, e As EventArgs) Handles dgvItemM.MenuClick
         ' A negative RowIndex is not a data row, so there is no item to report on.
