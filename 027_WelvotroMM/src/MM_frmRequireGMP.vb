@@ -237,7 +237,7 @@ Public Class MM_frmRequireGMP
         dgvItem.BestFitColumns()
 
         ' An empty StageID or "ZZZ" leaves the item grid unfiltered.
-        If StageID.Equals("") Then Exit Sub
+        If String.IsNullOrEmpty(StageID) Then Exit Sub
         If StageID.Equals("ZZZ") Then Exit Sub
 
         Dim Fil = StageID
