@@ -448,7 +448,7 @@ Public Class MM_clsMaster
             temp = .ReturnDataTable
             MasterRData.Merge(temp, True, MissingSchemaAction.Ignore)
         End With
-        JS_FixNull(MasterPData)
+        JS_FixNull(MasterRData)
     End Sub
     Public Sub Excel_Load()
         Dim temp As DataTable
