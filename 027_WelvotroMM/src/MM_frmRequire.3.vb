@@ -146,14 +146,15 @@ Partial Public Class MM_frmRequire
         With New AP_ImportExcel
             .Excel = MenuAllow.MenuID & "D.xlsx"
             If .ShowDialog = Windows.Forms.DialogResult.OK Then
-                ' Any error during the import jumps to Break, so the wait form always closes. No
-                ' error message is raised here.
+                ' Any error during the import jumps to Break, so the wait form always closes. The
+                ' error is then shown to the user.
                 On Error GoTo Break
                 JS_WaitFormShow()
                 List.ItemExcel()
                 dgcItem.DataSource = List.ItemBind
 Break:
                 JS_WaitFormClose()
+                If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation)
             End If
         End With
         flpTools.Options.CloseOnOuterClick = True
@@ -280,7 +281,7 @@ Public Class MM_clsCapacity
         End With
     End Function
     ''' <summary>
-    ''' Returns the row under ListBind.Position. On an empty table it returns a new row that is
+    ''' Returns the current row of ListBind. On an empty table it returns a new row that is
     ''' never added, so its MachineID holds the column default. A deleted current row makes
     ''' AcceptChanges commit every pending change in ListData before the lookup is retried.
     ''' </summary>
