@@ -69,7 +69,7 @@ ErrLine:
         If dgvItemF.FocusedColumn.Name.Equals("LotNo") Then
             Dim ItemID As String = drF.Item("FItemID")
             If ItemID.Equals("") Then Exit Sub
-            Dim f As New Welvotro.AP.AP_frmLotBal
+            Using f As New Welvotro.AP.AP_frmLotBal
             With f
                 .List.BranchID = cmbBranchID.Text
                 .List.iData = 1
@@ -95,8 +95,9 @@ ErrLine:
                     dgvItemF.SetFocusedValue(dr.Item("LotNo"))
                 End If
             End With
+            End Using
         Else
-            Dim f As New Welvotro.AP.AP_frmRemark
+            Using f As New Welvotro.AP.AP_frmRemark
             With f
                 .Remark = drF.Item(dgvItemF.FocusedColumn.Name)
                 ' A cancelled remark dialog leaves both the grid cell and the row unchanged.
@@ -104,6 +105,7 @@ ErrLine:
                 dgvItemF.SetFocusedValue(.Remark)
                 drF.Item(dgvItemF.FocusedColumn.Name) = .Remark
             End With
+            End Using
         End If
     End Sub
 

@@ -64,7 +64,8 @@ Err:
         Dim iItemID = CStr(iRow("MItemID"))
         If iItemID.Equals("") Then Exit Sub
 
-        With New AP_frmLotBal
+        Using _Frm As New AP_frmLotBal
+        With _Frm
             .List.BranchID = cmbBranchID.Text
             .List.iData = 1
             .List.ItemID = iItemID
@@ -90,6 +91,7 @@ Err:
             iRow("LotNo") = iReturnRow("LotNo")
             dgvItemM.SetFocusedValue(iReturnRow("LotNo"))
         End With
+        End Using
     End Sub
 
     Private Sub dgvItemM_ShowingEditor(sender As Object, e As CancelEventArgs) Handles dgvItemM.ShowingEditor

@@ -33,7 +33,7 @@ Partial Public Class MM_frmProduct
             If IvmAcctID.Equals("") Then Return
 
             Me.Cursor = Cursors.WaitCursor
-            Dim Frm As New Welvotro.AP.AP_frmLotBal
+            Using Frm As New Welvotro.AP.AP_frmLotBal
             With Frm
                 .List.BranchID = cmbBranchID.Text
                 ' cmbiData must hold a whole number from 0 to 255, or CByte throws.
@@ -62,8 +62,9 @@ Partial Public Class MM_frmProduct
                 End If
                 Me.Cursor = Cursors.Default
             End With
+            End Using
         Else
-            Dim Frm As New AP.AP_frmRemark
+            Using Frm As New AP.AP_frmRemark
             With Frm
                 .Remark = CType(drH(dgvItemF.FocusedColumn.Name), String)
                 If .ShowDialog = Windows.Forms.DialogResult.OK Then
@@ -73,6 +74,7 @@ Partial Public Class MM_frmProduct
                     drH(dgvItemF.FocusedColumn.Name) = .Remark
                 End If
             End With
+            End Using
         End If
     End Sub
 
@@ -319,7 +321,7 @@ EndSub:
         If IvmAcctID.Equals("") Then Return
 
         Me.Cursor = Cursors.WaitCursor
-        Dim Frm As New AP.AP_frmLotBal
+        Using Frm As New AP.AP_frmLotBal
         With Frm
             .List.BranchID = cmbBranchID.Text
             .List.iData = CByte(cmbiData.Text)
@@ -343,6 +345,7 @@ EndSub:
             End If
             Me.Cursor = Cursors.Default
         End With
+        End Using
     End Sub
 
     Private Sub dgvItemS_CellValueChanged(ByVal sender As Object, ByVal e As DevExpress.XtraGrid.Views.Base.CellValueChangedEventArgs) _
@@ -546,7 +549,7 @@ EndSub:
         If IvmAcctID.Equals("") Then Return
 
         Me.Cursor = Cursors.WaitCursor
-        Dim Frm As New AP.AP_frmLotBal
+        Using Frm As New AP.AP_frmLotBal
         With Frm
             .List.BranchID = cmbBranchID.Text
             .List.iData = CByte(cmbiData.Text)
@@ -570,6 +573,7 @@ EndSub:
             End If
             Me.Cursor = Cursors.Default
         End With
+        End Using
     End Sub
 
 #End Region
