@@ -275,16 +275,14 @@ Partial Public Class MM_frmMaster
             .AllowLoad()
             .MenuID += "I"
         End With
-        Dim ListD As DataTable = TryCast(List.TreeBind.DataSource, DataTable)
         With New MM_frmMasterItem
             .MasterP.MRowID = txtMRowID.Text
             .MasterP.PRowID = txtPRowID.Text
             .MasterP.CRowID = txtCRowID.Text
             .MasterP.iTree = nudiTree.Value
-            ' This indexes the table by binding position, which matches the table row index only
-            ' while the tree source is neither sorted nor filtered.
-            .MasterP.Remark1 = ListD.Rows(List.TreeBind.Position).Item("Remark1")
-            .MasterP.Remark2 = ListD.Rows(List.TreeBind.Position).Item("Remark2")
+            ' The remarks come from the tree's current row, also when the tree is sorted or filtered.
+            .MasterP.Remark1 = CType(List.TreeBind.Current, DataRowView).Row.Item("Remark1")
+            .MasterP.Remark2 = CType(List.TreeBind.Current, DataRowView).Row.Item("Remark2")
             .MenuAllow = MenuAllow
             .MasterDate = cldMasterDate.DateTime
             .iStatus = 3

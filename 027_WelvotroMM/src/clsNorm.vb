@@ -76,7 +76,7 @@ Public Class MM_clsNorm
         If NormList.Rows.Count <= 0 Then
             Return NormList.NewRow
         End If
-        Return NormList.Rows(NormBind.Position)
+        Return CType(NormBind.Current, DataRowView).Row
     End Function
     Public Sub NormPrint()
         Dim _myForm As New MM_prtVoucherMN
@@ -121,7 +121,7 @@ Public Class MM_clsNorm
         If TreeList.Rows.Count <= 0 Then
             Return TreeList.NewRow
         End If
-        Return TreeList.Rows(TreeBind.Position)
+        Return CType(TreeBind.Current, DataRowView).Row
     End Function
     ''' <summary>
     ''' Pushes the row's values out to the bound controls.
