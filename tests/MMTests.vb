@@ -1775,4 +1775,22 @@ Public Class MMTests
         Assert.Equal(0, Session.Find(Of GridView)(screen, "dgbGrid").RowCount)
         Assert.Equal(DevExpress.XtraBars.Docking.DockVisibility.Visible, Session.Find(Of DevExpress.XtraBars.Docking.DockPanel)(screen, "DockPanel1").Visibility)
     End Sub
+
+    ' MMC's category outputs: a row deleted in the grid is gone from the table once saved.
+    <Fact>
+    Public Sub CapacityCate_DeletesARowRemovedInTheGrid()
+        Machines()
+        Exec("REPLACE INTO MM_tblCapacityCate (MacCateID, ItemPlanID, PlanHourStd, PlanMonDay) VALUES ('T38C', 'T38K', 12, 20)")
+        Dim screen = Session.Open("MMC")
+        Session.Press(screen, "btnTools")
+        OnDialog(Of MM.MM_frmCapacityCate)(Sub() Session.Press(screen, "btnMacCate"), Sub(f)
+                                                                                        Session.Press(f, "btnEdit")
+                                                                                        Dim grid = Session.Find(Of GridView)(f, "dgvList")
+                                                                                        grid.DeleteRow(Enumerable.Range(0, grid.RowCount).Single(Function(i) CStr(grid.GetRowCellValue(i, "MacCateID")) = "T38C"))
+                                                                                        Session.Press(f, "btnSave")
+                                                                                        f.DialogResult = DialogResult.Abort
+                                                                                    End Sub)
+        Assert.Empty(Rows("SELECT PlanHourStd FROM MM_tblCapacityCate WHERE MacCateID = 'T38C'"))
+        Exec("CALL MM_spMaster_Del('T38PS')")
+    End Sub
 End Class
