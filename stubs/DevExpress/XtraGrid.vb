@@ -302,6 +302,16 @@ Namespace DevExpress.XtraGrid
             Add(n)
             Return n
         End Function
+
+        ' The node of that relation, or Nothing where none has it.
+        Default Public Overloads ReadOnly Property Item(relationName As String) As GridLevelNode
+            Get
+                For Each n As GridLevelNode In Me
+                    If n.RelationName = relationName Then Return n
+                Next
+                Return Nothing
+            End Get
+        End Property
     End Class
 
     ' A summary: the view computes its value from its rows on request.
