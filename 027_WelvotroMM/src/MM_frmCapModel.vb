@@ -296,8 +296,8 @@ Public Class MM_frmCapModel
         With dgvDetail
             ' The detail grid is editable only when the status is above 1.
             .OptionsBehavior.ReadOnly = IIf(iStatus > 1, False, True)
-            .OptionsBehavior.AllowAddRows = False
-            .OptionsBehavior.AllowDeleteRows = False
+            .OptionsBehavior.AllowAddRows = DevExpress.Utils.DefaultBoolean.False
+            .OptionsBehavior.AllowDeleteRows = DevExpress.Utils.DefaultBoolean.False
             .OptionsView.ShowAutoFilterRow = True
             .OptionsCustomization.AllowSort = CanClose
 
