@@ -159,11 +159,11 @@ Public Class SS_clsContList
     End Sub
 
     Public Sub ListWrite()
-        ListBind.EndEdit()
-
         For Each bind As Binding In ListBind.CurrencyManager.Bindings
             bind.WriteValue()
         Next
+
+        ListBind.EndEdit()
     End Sub
 
     Public Function ListPosition() As DataRow
