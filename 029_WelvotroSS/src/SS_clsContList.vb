@@ -79,7 +79,7 @@ Public Class SS_clsContList
     End Function
 
     Public Function ListCopy() As DataRow
-        Dim dr = JS_Data.JS_CopyRow(ListData, ListBind.Position)
+        Dim dr = JS_Data.JS_CopyRow(ListData, ListPosition)
 
         With dr
             ' A copy always starts open, whatever the source row's closed flag was.
