@@ -227,10 +227,10 @@ Public Class SS_clsWeighting
     End Sub
 
     Public Sub ListWrite()
-        ListBind.EndEdit()
         For Each bind As Binding In ListBind.CurrencyManager.Bindings
             bind.WriteValue()
         Next
+        ListBind.EndEdit()
     End Sub
 
     ''' <summary>
