@@ -476,13 +476,13 @@ Public Class SS_frmScaleItem : Inherits Libs.JS_Form
         Select Case sender.Name
             Case nudQtyUM1.Name : If lblUMID1.Text.ToUpper.Equals(ScaleUMID) Then Exit Sub
                 If lblUMID2.Text.Equals(lblUMID1.Text) Then nudQtyUM2.Value = nudQtyUM1.Value
-                If lblUMID3.Text.ToUpper.Equals(lblUMID1.Text) Then nudQtyUM3.Value = nudQtyUM1.Value
+                If lblUMID3.Text.Equals(lblUMID1.Text) Then nudQtyUM3.Value = nudQtyUM1.Value
             Case nudQtyUM2.Name : If lblUMID2.Text.ToUpper.Equals(ScaleUMID) Then Exit Sub
                 If lblUMID1.Text.Equals(lblUMID2.Text) Then nudQtyUM1.Value = nudQtyUM2.Value
                 If lblUMID3.Text.Equals(lblUMID2.Text) Then nudQtyUM3.Value = nudQtyUM2.Value
             Case nudQtyUM3.Name : If lblUMID3.Text.ToUpper.Equals(ScaleUMID) Then Exit Sub
                 If lblUMID1.Text.Equals(lblUMID3.Text) Then nudQtyUM1.Value = nudQtyUM3.Value
-                If lblUMID2.Text.ToUpper.Equals(lblUMID3.Text) Then nudQtyUM2.Value = nudQtyUM3.Value
+                If lblUMID2.Text.Equals(lblUMID3.Text) Then nudQtyUM2.Value = nudQtyUM3.Value
         End Select
     End Sub
     Private Sub slkLocalID_BeforePopup(sender As Object, e As EventArgs) Handles slkLocalID.BeforePopup

@@ -386,7 +386,7 @@ Public Class SS_frmScaleWeave
             Case nudQtyUM1.Name
                 If lblUMID1.Text.ToUpper.Equals(ScaleUMID) Then Exit Sub
                 If lblUMID2.Text.Equals(lblUMID1.Text) Then nudQtyUM2.Value = nudQtyUM1.Value
-                If lblUMID3.Text.ToUpper.Equals(lblUMID1.Text) Then nudQtyUM3.Value = nudQtyUM1.Value
+                If lblUMID3.Text.Equals(lblUMID1.Text) Then nudQtyUM3.Value = nudQtyUM1.Value
             Case nudQtyUM2.Name
                 If lblUMID2.Text.ToUpper.Equals(ScaleUMID) Then Exit Sub
                 If lblUMID1.Text.Equals(lblUMID2.Text) Then nudQtyUM1.Value = nudQtyUM2.Value
@@ -394,7 +394,7 @@ Public Class SS_frmScaleWeave
             Case nudQtyUM3.Name
                 If lblUMID3.Text.ToUpper.Equals(ScaleUMID) Then Exit Sub
                 If lblUMID1.Text.Equals(lblUMID3.Text) Then nudQtyUM1.Value = nudQtyUM3.Value
-                If lblUMID2.Text.ToUpper.Equals(lblUMID3.Text) Then nudQtyUM2.Value = nudQtyUM3.Value
+                If lblUMID2.Text.Equals(lblUMID3.Text) Then nudQtyUM2.Value = nudQtyUM3.Value
         End Select
     End Sub
 
