@@ -150,9 +150,8 @@ Partial Public Class SS_frmIdentityWAdd
         If Setup.IsQuant AndAlso JS_ErrorValidate(nudQuantitative, "") Then BefSave = False
         ' All three quantities are validated together for the same reason.
         If JS_ErrorValidate(nudQtyUM1, "") Or JS_ErrorValidate(nudQtyUM2, "") Or JS_ErrorValidate(nudQtyUM3, "") Then BefSave = False
-        ' This is an exact, case-sensitive match on "KG", while NetWeight compares
-        ' case-insensitively.
-        If {lblUMID1.Text, lblUMID2.Text, lblUMID3.Text}.Contains("KG") Then
+        ' Like NetWeight, this matches "KG" whatever its case.
+        If {lblUMID1.Text.ToUpper, lblUMID2.Text.ToUpper, lblUMID3.Text.ToUpper}.Contains("KG") Then
             If Setup.IsPack AndAlso JS_ErrorValidate(nudKgPack, "") Then BefSave = False
         End If
         ' Gross must exceed the pack weight, so the saved net weight is always positive.

@@ -147,7 +147,7 @@ Partial Public Class SS_frmIdentityWget
 
         ' Mac dau tui (Neu goi = Kg)
         ' nudKgPack
-        If New String() {lblUMID1.Text, lblUMID2.Text, lblUMID3.Text}.Contains("KG") = True Then
+        If New String() {lblUMID1.Text.ToUpper, lblUMID2.Text.ToUpper, lblUMID3.Text.ToUpper}.Contains("KG") = True Then
             ' Packaging weight is required only when one of the three units is KG and the setup
             ' asks for it.
             If Setup.IsPack = True Then
