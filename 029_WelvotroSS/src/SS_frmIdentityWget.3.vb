@@ -67,13 +67,12 @@ Partial Public Class SS_frmIdentityWget
                         JS_ErrorPro.SetError(cldWorkDate, "Ngày tính công không đúng.")
                         bCheck = False
                     End If
-                ' Hour > 18 means 19:00 onward, when the work date must be today. From 07:00 to
-                ' 18:59 this shift is rejected. From 00:00 to 06:59 only the later
-                ' today-or-yesterday check applies.
+                ' From 18:00 the work date must be today. From 07:00 to 17:59 this shift is
+                ' rejected. From 00:00 to 06:59 only the later today-or-yesterday check applies.
                 Case "1N2"
 
                     ' 18H00 --> 24H00
-                    If Now.Hour > 18 Then
+                    If Now.Hour >= 18 Then
 
                         ' Ngay tinh cong khong dung
                         If DateDiff(DateInterval.Day, cldWorkDate.DateTime, Today) <> 0 Then
