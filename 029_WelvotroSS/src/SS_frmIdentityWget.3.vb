@@ -238,7 +238,7 @@ Partial Public Class SS_frmIdentityWget
                 vMin = nudQtyQC.Value * (1 - (.Item("FactorQ") / 100))
 
                 ' Neu co QT la Kg thi lay KG kia ra so sanh voi so luong luc nay
-                If lblUMID1.Text.Equals("KG") AndAlso lblUMID2.Text.Equals("KG") = False Then
+                If lblUMID1.Text.ToUpper.Equals("KG") AndAlso lblUMID2.Text.ToUpper.Equals("KG") = False Then
                     ' Only the non-KG unit is compared with QtyQC. If both units or neither are
                     ' KG, no QC check is made.
                     If (nudQtyUM2.Value < vMin OrElse nudQtyUM2.Value > vMax) Then
@@ -246,7 +246,7 @@ Partial Public Class SS_frmIdentityWget
                         JS_ErrorPro.SetError(nudQtyQC, "Số lượng 2<->QC không đúng.")
                         bCheck = False
                     End If
-                ElseIf lblUMID2.Text.Equals("KG") AndAlso lblUMID1.Text.Equals("KG") = False Then
+                ElseIf lblUMID2.Text.ToUpper.Equals("KG") AndAlso lblUMID1.Text.ToUpper.Equals("KG") = False Then
 
                     If (nudQtyUM1.Value < vMin OrElse nudQtyUM1.Value > vMax) Then
                         JS_ErrorPro.SetError(nudQtyUM1, "Số lượng 1<->QC không đúng.")

@@ -149,18 +149,17 @@ Partial Public Class SS_frmScaleEnded
         End If
 
         ' This runs only when a quantitative value was entered. It compares the QC quantity with
-        ' whichever of UM1 or UM2 is not KG. Equals here ignores Option Compare Text, so only an
-        ' exact "KG" label enters either branch.
+        ' whichever of UM1 or UM2 is not KG, whatever the label's case.
         If ItemRow("FactorQ") > 0 AndAlso nudQuantitative.Value > 0 Then
             Dim MaxV = nudQtyQC.Value * (1 + (ItemRow("FactorQ") / 100))
             Dim MinV = nudQtyQC.Value * (1 - (ItemRow("FactorQ") / 100))
-            If lblUMID1.Text.Equals("KG") AndAlso Not lblUMID2.Text.Equals("KG") Then
+            If lblUMID1.Text.ToUpper.Equals("KG") AndAlso Not lblUMID2.Text.ToUpper.Equals("KG") Then
                 If nudQtyUM2.Value < MinV Or nudQtyUM2.Value > MaxV Then
                     JS_ErrorPro.SetError(nudQtyUM2, "Số lượng 2<->QC không đúng.")
                     JS_ErrorPro.SetError(nudQtyQC, "Số lượng 2<->QC không đúng.")
                     Ok = False
                 End If
-            ElseIf lblUMID2.Text.Equals("KG") AndAlso Not lblUMID1.Text.Equals("KG") Then
+            ElseIf lblUMID2.Text.ToUpper.Equals("KG") AndAlso Not lblUMID1.Text.ToUpper.Equals("KG") Then
                 If nudQtyUM1.Value < MinV Or nudQtyUM1.Value > MaxV Then
                     JS_ErrorPro.SetError(nudQtyUM1, "Số lượng 1<->QC không đúng.")
                     JS_ErrorPro.SetError(nudQtyQC, "Số lượng 1<->QC không đúng.")

@@ -168,9 +168,9 @@ Public Class SS_frmScalePackage
                         Dim gmax As Decimal = CDec(nudQtyQC.Value * (1 + (.Item("FactorQ") / 100)))
                         Dim gmin As Decimal = CDec(nudQtyQC.Value * (1 - (.Item("FactorQ") / 100)))
 
-                        If lblUMID1.Text.Equals("KG") AndAlso Not lblUMID2.Text.Equals("KG") Then
+                        If lblUMID1.Text.ToUpper.Equals("KG") AndAlso Not lblUMID2.Text.ToUpper.Equals("KG") Then
                             If nudQtyUM2.Value < gmin OrElse nudQtyUM2.Value > gmax Then JS_Common.JS_ErrorPro.SetError(nudQtyUM2, "Số lượng 2<->QC không đúng.") : JS_Common.JS_ErrorPro.SetError(nudQtyQC, "Số lượng 2<->QC không đúng.") : BefSave = False
-                        ElseIf lblUMID2.Text.Equals("KG") AndAlso Not lblUMID1.Text.Equals("KG") Then
+                        ElseIf lblUMID2.Text.ToUpper.Equals("KG") AndAlso Not lblUMID1.Text.ToUpper.Equals("KG") Then
                             If nudQtyUM1.Value < gmin OrElse nudQtyUM1.Value > gmax Then JS_Common.JS_ErrorPro.SetError(nudQtyUM1, "Số lượng 1<->QC không đúng.") : JS_Common.JS_ErrorPro.SetError(nudQtyQC, "Số lượng 1<->QC không đúng.") : BefSave = False
                         End If
                     End If
