@@ -262,10 +262,10 @@ Public Class SS_frmScaleWeave
         nudKgPack.Value = 0 + nudKgPack2.Value
         Dim KgNet As Decimal = nudKgGross.Value - nudKgPack.Value
 
-        ' Only KG-labelled fields get the net weight, whatever ScaleUMID is.
-        If lblUMID1.Text.ToUpper.Equals("KG") Then nudQtyUM1.Value = KgNet
-        If lblUMID2.Text.ToUpper.Equals("KG") Then nudQtyUM2.Value = KgNet
-        If lblUMID3.Text.ToUpper.Equals("KG") Then nudQtyUM3.Value = KgNet
+        ' The net fills every unit labelled with the scale's unit.
+        If lblUMID1.Text.ToUpper.Equals(ScaleUMID) Then nudQtyUM1.Value = KgNet
+        If lblUMID2.Text.ToUpper.Equals(ScaleUMID) Then nudQtyUM2.Value = KgNet
+        If lblUMID3.Text.ToUpper.Equals(ScaleUMID) Then nudQtyUM3.Value = KgNet
 
         Call SaveEnable()
     End Sub
