@@ -167,7 +167,7 @@ Public Class SS_frmScaleItem : Inherits Libs.JS_Form
             nudKgGross, "Dữ liệu anh/chị nhập không đúng.") : BefSave = False
         ' One of the three units must equal the scale's unit, or no quantity comes from the
         ' weight.
-        If {lblUMID1.Text, lblUMID2.Text, lblUMID3.Text}.Contains(ScaleUMID) Then
+        If {lblUMID1.Text.ToUpper, lblUMID2.Text.ToUpper, lblUMID3.Text.ToUpper}.Contains(ScaleUMID) Then
             If Setup.IsPack Then
                 If Libs.JS_Funs.JS_ErrorValidate(nudKgPack, "") Then BefSave = False
             End If

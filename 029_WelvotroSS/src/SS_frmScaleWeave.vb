@@ -68,9 +68,9 @@ Public Class SS_frmScaleWeave
             XSave = False
         End If
 
-        ' Array Contains compares exactly, so it ignores Option Compare Text. One unit label must
-        ' equal ScaleUMID or saving is blocked.
-        If {lblUMID1.Text, lblUMID2.Text, lblUMID3.Text}.Contains(ScaleUMID) Then
+        ' Array Contains compares exactly, so the labels are upper-cased first. One unit label
+        ' must equal ScaleUMID or saving is blocked.
+        If {lblUMID1.Text.ToUpper, lblUMID2.Text.ToUpper, lblUMID3.Text.ToUpper}.Contains(ScaleUMID) Then
             If Setup.IsPack Then
                 'Nếu đvt cân tính lượng phụ
                 If JS_Funs.JS_ErrorValidate(nudKgPack, "") Then XSave = False
