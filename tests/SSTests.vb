@@ -260,6 +260,24 @@ Public Class SSTests
                      scanned.Rows(0).ItemArray.Select(Function(v) If(TypeOf v Is Decimal, CDec(v).ToString("0.##"), CStr(v))))
     End Sub
 
+    ' The receiving scale as IM's receipt opens it (tabEntry's Scale): a label scanned is saved on the session at the weight
+    ' read from the scale less its packing, not at the weight it had.
+    <Fact>
+    Public Sub LabelReceivedIsSavedAtTheWeightRead()
+        Store()
+        Exec("DELETE FROM SS_tmpIdentity WHERE SessionID = 'T9SSV'")
+        Dim label As New SS_clsIdentityList With {.TransIV = "IST", .BranchID = JS_BranchID, .ItemID = "T9SSW", .StoreID = "T9SSK",
+                                                 .KgNet = 20, .KgPack1 = 1, .KgPack2 = 0.5D, .QtyUM1 = 20, .QtyUM2 = 40, .QtyUM3 = 40, .WorkDate = Today}
+        Assert.True(label.Add(""))
+        Dim rec As New SS_frmIdentityRec With {.BranchID = JS_BranchID, .StoreID = "T9SSK", .SessionID = "T9SSV", .MenuAllow = New JS_MenuAllow With {.MenuID = "IR"}}
+        Weigh(Of SS_frmIdentityRec)(25.5D, Sub() rec.ShowDialog(), Sub(f) Session.Press(f, "btnSave"),
+                                    Sub(f)
+                                        Session.Enter(f, "txtIdentityID", label.IdentityID)
+                                        KeyPress(Session.Find(Of Control)(f, "txtIdentityID"), Keys.Enter)
+                                    End Sub)
+        Assert.Equal({"24", "24"}, Table("SELECT KgNet, QtyUM1 FROM SS_tmpIdentity WHERE SessionID = 'T9SSV'").Rows(0).ItemArray.Select(Function(v) CDec(v).ToString("0.##")))
+    End Sub
+
     ' The truck scale (YPVW): a truck checked in (btnCheckin) is weighed on the scale and saved as a ticket of the day, which
     ' the screen lists; the same truck can't check in again while it is in, and checks out (its ticket scanned) weighed again.
     <Fact>
