@@ -229,6 +229,16 @@ Public Class HT_clsItemGroup
 		ItemData.Rows.Add(rowNew)
 		Return rowNew
 	End Function
+	''' <summary>
+	''' Removes the rows with neither SeriesID nor ItemID: a row holds one or the other.
+	''' </summary>
+	Sub ItemDelEmpty()
+		For i As Integer = ItemData.Rows.Count - 1 To 0 Step -1
+			Dim oRow = ItemData.Rows(i)
+			If oRow.RowState = DataRowState.Deleted Then Continue For
+			If JS_Funs.JS_IsNull(oRow("SeriesID"), "").Equals("") AndAlso JS_Funs.JS_IsNull(oRow("ItemID"), "").Equals("") Then ItemData.Rows.Remove(oRow)
+		Next
+	End Sub
 	Public Sub ItemExcel()
 		With JS_SVR
 			.SqlCmdType = CommandType.StoredProcedure

@@ -345,15 +345,6 @@ Public Class HT_frmItemGroup1
 		List.ItemNew()
 	End Sub
 
-	Private Sub ItemDelEmptyRows()
-		For i As Integer = List.ItemData.Rows.Count - 1 To 0 Step -1
-			Dim _Rows = List.ItemData.Rows(i)
-			If _Rows.RowState = DataRowState.Deleted Then Continue For
-			If JS_Funs.JS_IsNull(_Rows("SeriesID"), "").Equals("") AndAlso
-				JS_Funs.JS_IsNull(_Rows("ItemID"), "").Equals("") Then List.ItemData.Rows.Remove(_Rows)
-		Next
-	End Sub
-
 	Private Sub GridEmp()
 		dgcEmp.Dock = DockStyle.Fill
 
@@ -686,7 +677,7 @@ Public Class HT_frmItemGroup1
 
 			If .ShowDialog = Windows.Forms.DialogResult.OK Then
 				' Rows with neither SeriesID nor ItemID are removed before and after filling the new ones.
-				ItemDelEmptyRows()
+				List.ItemDelEmpty()
 				For Each _Row As DataRow In .Listed.DataSaved.Rows
 					List.ItemNew()
 					' Row index is used as row handle. This holds only while sorting and filters
@@ -695,7 +686,7 @@ Public Class HT_frmItemGroup1
 					dgvItem.SetRowCellValue(List.ItemData.Rows.Count - 1, "SeriesID", _Row("PrintID"))
 				Next
 
-				ItemDelEmptyRows()
+				List.ItemDelEmpty()
 			End If
 		End With
 
@@ -717,7 +708,7 @@ Public Class HT_frmItemGroup1
 					List.ItemNew()
 					dgvItem.SetRowCellValue(List.ItemData.Rows.Count - 1, "ItemID", _Listed(iList))
 				Next
-				ItemDelEmptyRows()
+				List.ItemDelEmpty()
 				tabDetail.SelectedTabPage = pageDetail
 			End If
 		End With

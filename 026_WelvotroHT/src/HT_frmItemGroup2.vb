@@ -719,14 +719,6 @@ Public Class HT_frmItemGroup2
         End With
         flpTools.Options.CloseOnOuterClick = True
     End Sub
-	Private Sub ItemDelEmptyRows()
-		' Removes only the rows with neither SeriesID nor ItemID: a row holds one or the other.
-		For i As Integer = List.ItemData.Rows.Count - 1 To 0 Step -1
-			Dim oRow = List.ItemData.Rows(i)
-			If oRow.RowState = DataRowState.Deleted Then Continue For
-			If JS_IsNull(oRow("SeriesID"), "").Equals("") AndAlso JS_IsNull(oRow("ItemID"), "").Equals("") Then List.ItemData.Rows.Remove(oRow)
-		Next
-	End Sub
     Private Sub btnSeries_Click(sender As Object, e As EventArgs) Handles btnSeries.Click
 		'   Chọn dòng sản phẩm
 		If Not BefSave(1) Then Exit Sub
@@ -739,7 +731,7 @@ Public Class HT_frmItemGroup2
 			.Listed.IsMultiSelect = True
 
 			If .ShowDialog() = DialogResult.OK Then
-				ItemDelEmptyRows()
+				List.ItemDelEmpty()
 				For Each wRow As DataRow In .Listed.DataSaved.Rows
 					List.ItemNew()
 					' The value is set through the grid, not the DataRow, so CellValueChanged
@@ -748,7 +740,7 @@ Public Class HT_frmItemGroup2
 					' StatusChanged clears sorting and filters on every status change.
 					dgvItem.SetRowCellValue(List.ItemData.Rows.Count - 1, "SeriesID", wRow("PrintID"))
 				Next
-				ItemDelEmptyRows()
+				List.ItemDelEmpty()
 			End If
 
 		End With
@@ -776,7 +768,7 @@ Public Class HT_frmItemGroup2
 					' CellValueChanged fills ItemName1 and UMID from UMID1.
 					dgvItem.SetRowCellValue(List.ItemData.Rows.Count - 1, "ItemID", arrCode(i))
 				Next
-				ItemDelEmptyRows()
+				List.ItemDelEmpty()
 				tabDetail.SelectedTabPage = pageDetail
 			End If
 		End With
