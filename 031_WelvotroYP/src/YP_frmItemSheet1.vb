@@ -672,7 +672,6 @@ Public Class YP_frmItemSheet1
     End Sub
 
     Private Sub JS_ActionBar1_ClickSave(ByVal Sender As Object, ByVal e As EventArgs) Handles JS_ActionBar1.ClickSave
-        If Sender.Tag.Equals("Deny") Then Exit Sub 'Neu Sender.Tag = "Deny" thi khong xu ly nua
         If BefSave(0) = False Then Exit Sub
 
         With List
