@@ -747,7 +747,10 @@ Public Class YP_frmWagePrice
             dgcItem.DataSource = List.ItemData
             flpTools.HidePopup()
 Exception:
+            Dim iErr As Integer = Err.Number
+            Dim sErr As String = Err.Description
             JS_WaitFormClose()
+            If iErr <> 0 Then XtraMessageBox.Show(sErr)
         End If
         flpTools.Options.CloseOnOuterClick = True
     End Sub
