@@ -487,7 +487,7 @@ Public Class YP_frmWageRate
         Select Case iStatus
             Case 2
                 ' The count is taken before the unsaved new record is removed.
-                If List.ListCount >= 1 Then
+                If List.ListCount > 1 Then
                     iStatus = 1
                 Else
                     iStatus = 0
@@ -632,6 +632,7 @@ Public Class YP_frmWageRate
                 flpTools.HidePopup()
 
 JS_Error:       JS_WaitFormClose()
+                If Err.Number <> 0 Then XtraMessageBox.Show(Err.Description)
                 'End:Lay dl tu excel
             End If
         End With
