@@ -118,11 +118,10 @@ Public Class YP_rpt31Coated
                 .SqlParaAdd("@OutputName", JS_OutputName)
                 DataRpt = .ReturnDataTable
             End With
-            ' Any exception is swallowed here and leaves RunSP False, so Print exits with no
-            ' message.
+            ' Any exception is shown to the user here and leaves RunSP False, so Print exits.
             If DataRpt IsNot Nothing Then RunSP = True
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 
