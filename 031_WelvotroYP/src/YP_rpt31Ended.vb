@@ -101,9 +101,11 @@ Public Class YP_rpt31Ended
                 .SqlParaAdd("@OutputName", JS_OutputName)
                 DataRpt = .ReturnDataTable
             End With
-            ' Any exception leaves the result False, so Print stops without showing anything.
+            ' Any exception is shown and leaves the result False, so Print stops without showing the
+            ' report, grid or pivot.
             If DataRpt IsNot Nothing Then RunSP = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
     Private Sub Me_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
