@@ -108,10 +108,10 @@ Public Class YP_rpt31Flexo
                 .SqlParaAdd("@OutputName", JS_Common.JS_OutputName)
                 DataRpt = .ReturnDataTable
             End With
-            ' Any exception is swallowed, so a failed call only shows up as False and Print exits
-            ' without a message.
+            ' Any exception is shown to the user, then the call returns False and Print exits.
             If DataRpt IsNot Nothing Then blnLoaded = True
         Catch ex As Exception
+            XtraMessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return blnLoaded
     End Function
