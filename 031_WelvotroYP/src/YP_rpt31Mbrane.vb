@@ -64,7 +64,7 @@ Public Class YP_rpt31Mbrane : Inherits JS_Form
                 AP_ProdLine1.TextSelected + AP_MacListed1.TextSelected + AP_ItemListed1.TextSelected
         End With
         DataRpt = New DataTable
-        ' If RunSP fails, nothing is shown and the grid keeps its earlier data source.
+        ' If RunSP fails, no report is shown and the grid keeps its earlier data source.
         If RunSP() = False Then Exit Sub
 
         Select Case iReturn
@@ -125,11 +125,12 @@ Public Class YP_rpt31Mbrane : Inherits JS_Form
                 DataRpt = .ReturnDataTable
             End With
 
-            ' Errors are swallowed and RunSP stays False. A returned Nothing also counts as a
-            ' failure.
+            ' On an error a message is shown and RunSP stays False. A returned Nothing also counts
+            ' as a failure.
             If DataRpt IsNot Nothing Then RunSP = True
 
         Catch ex As Exception
+            XtraMessageBox.Show(ex.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 
