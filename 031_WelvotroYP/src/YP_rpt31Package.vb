@@ -120,6 +120,7 @@ Public Class YP_rpt31Package
             End With
             If (Not DataRpt Is Nothing) Then Return True
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, Me.Text)
         End Try
     End Function
 
@@ -195,8 +196,7 @@ Public Class YP_rpt31Package
         If e.Column Is Nothing Then Return
         ' Negative handles are group and other non-data rows, which keep their normal look.
         If e.RowHandle < 0 Then Return
-        ' Matched on the column Name, so a layout that renames the column loses the highlight.
-        Select Case e.Column.Name
+        Select Case e.Column.FieldName
             Case "QtyUM1"
                 e.Appearance.BackColor = Color.LightGoldenrodYellow
                 e.Appearance.BackColor2 = Color.LightGoldenrodYellow
