@@ -125,6 +125,7 @@ Public Class YP_rpt31Recycle
             End With
             If Me.DataRpt IsNot Nothing Then Result = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return Result
     End Function
