@@ -56,8 +56,8 @@ Public Class YP_rpt31Split
         End With
         '=====Get data=====
         DataRpt = New DataTable
-        ' RunSP returns False on any exception or a Nothing table. The screen then shows nothing,
-        ' and the grid keeps the rows from the previous run.
+        ' RunSP returns False on any exception or a Nothing table. An exception is shown as a
+        ' message, and the grid keeps the rows from the previous run.
         If Not RunSP() Then Exit Sub
         Select Case iReturn
             Case 2 'Return Grid
@@ -110,7 +110,8 @@ Public Class YP_rpt31Split
             End With
             If DataRpt IsNot Nothing Then RunSP = True
         Catch ex As Exception
-            ' The exception is swallowed here, so RunSP returns False without a message.
+            ' The error is shown to the user and RunSP returns False.
+            MessageBox.Show(ex.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Function
         End Try
     End Function
