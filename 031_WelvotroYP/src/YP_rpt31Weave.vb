@@ -169,7 +169,7 @@ Public Class YP_rpt31Weave
 
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
 
