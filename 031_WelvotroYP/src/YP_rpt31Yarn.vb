@@ -114,6 +114,7 @@ Public Class YP_rpt31Yarn
             ' A Nothing result counts as failure. An empty table still returns True.
             If DataRpt IsNot Nothing Then RunSP = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 #End Region
