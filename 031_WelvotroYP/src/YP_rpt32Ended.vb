@@ -116,9 +116,10 @@ Public Class YP_rpt32Ended
                 DataRpt = .ReturnDataTable()
             End With
             ' Any table that is not Nothing counts as success, even with no rows. An exception
-            ' leaves the result False, and Print stops with no message.
+            ' leaves the result False, shows its message, and Print stops.
             If Not DataRpt Is Nothing Then RunSP = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 #End Region
