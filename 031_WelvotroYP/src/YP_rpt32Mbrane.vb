@@ -207,8 +207,7 @@ Public Class YP_rpt32Mbrane
         ' Negative handles are not data rows, such as group rows, so they are left as drawn.
         If e.RowHandle < 0 Then Exit Sub
 
-        ' This matches the column Name, not its FieldName.
-        Select Case e.Column.Name
+        Select Case e.Column.FieldName
             Case "QtyUM1IV",
              "QtyUM2IV"
                 e.Appearance.BackColor = Color.LightGoldenrodYellow
