@@ -115,11 +115,11 @@ Public Class YP_rpt32Package
                 .SqlParaAdd("@OutputName", JS_Common.JS_OutputName)
                 Me.DataRpt = .ReturnDataTable
             End With
-            ' Any exception is swallowed here and leaves the result False, so Print stops without
-            ' showing anything or giving a message.
+            ' Any exception leaves the result False, so Print stops after the error message is
+            ' shown.
             If Me.DataRpt IsNot Nothing Then KQ = True
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return KQ
     End Function
