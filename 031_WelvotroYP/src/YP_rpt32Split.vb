@@ -71,8 +71,8 @@ Public Class YP_rpt32Split
         ' If RunSP throws before assigning DataRpt, it stays this empty table rather than the
         ' previous result.
         DataRpt = New DataTable
-        ' RunSP swallows exceptions and returns False, so a failed call just ends here with no
-        ' message.
+        ' RunSP shows any exception in a message and returns False, so a failed call ends here
+        ' after that message.
         If RunSP() = False Then Exit Sub
         If iReturn = 2 Then
             dgcGrid.DataSource = DataRpt
@@ -134,6 +134,7 @@ Public Class YP_rpt32Split
                 Return True
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
         Return Res
