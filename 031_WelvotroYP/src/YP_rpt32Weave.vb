@@ -115,7 +115,7 @@ Public Class YP_rpt32Weave
 
 #Region "RunSP"
     ''' <summary>
-    ''' Any exception is swallowed and shows up only as False. A Nothing result also gives False.
+    ''' Any exception is shown in a message and gives False. A Nothing result also gives False.
     ''' </summary>
     Public Function RunSP() As Boolean
         Dim bRunSP As Boolean = False
@@ -143,6 +143,7 @@ Public Class YP_rpt32Weave
             End With
             If DataRpt IsNot Nothing Then bRunSP = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return bRunSP
     End Function
