@@ -101,7 +101,7 @@ Public Class YP_rpt33Ended
     End Sub
     'Lay du lieu tu SQL
     Public Function RunSP() As Boolean
-        ' Any exception leaves the result False, so Print exits without showing data or an error.
+        ' Any exception is shown and leaves the result False, so Print exits without showing data.
         RunSP = False
         Try
             With JS_Common.JS_SVR
@@ -123,6 +123,7 @@ Public Class YP_rpt33Ended
             End With
             If Not DataRpt Is Nothing Then RunSP = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
     Private Sub Me_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
