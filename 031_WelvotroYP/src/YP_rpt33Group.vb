@@ -93,7 +93,7 @@ Public Class YP_rpt33Group
                 .SqlParaAdd("@EmpID", ParaFR.StaffID)
                 .SqlParaAdd("@IsReturn", ParaFR.IsReturn)
                 ' MenuID must be at least three characters long. A shorter one throws here, the
-                ' Catch below swallows it, and RunSP returns False.
+                ' Catch below reports it, and RunSP returns False.
                 .SqlParaAdd("@TransID", MenuAllow.MenuID.Substring(0, 3))
                 .SqlParaAdd("@OutputName", JS_OutputName)
                 DataRpt = .ReturnDataTable
@@ -103,6 +103,7 @@ Public Class YP_rpt33Group
             ' showing anything.
             If DataRpt IsNot Nothing Then RunSP = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 
