@@ -85,17 +85,18 @@ Public Class YP_rpt34Rate : Inherits Libs.JS_Form
                 .SqlParaAdd("@EmpID", ParaFR.StaffID)
                 .SqlParaAdd("@IsReturn", ParaFR.IsReturn)
                 ' Substring(0, 3) throws when MenuID is shorter than three characters; the Catch
-                ' turns that into False and Print exits without a message.
+                ' shows the error message, returns False and Print exits.
                 .SqlParaAdd("@TransID", MenuAllow.MenuID.Substring(0, 3))
                 .SqlParaAdd("@OutputName", Libs.JS_Common.JS_OutputName)
                 DataRpt = .ReturnDataTable()
             End With
 
-            ' A Nothing result counts as failure, like any exception swallowed below.
+            ' A Nothing result counts as failure, like any exception caught below.
             If DataRpt Is Nothing Then Exit Function
 
             bReturn = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return bReturn
     End Function
