@@ -102,8 +102,8 @@ Public Class YP_rpt35Price
                 .SqlParaAdd("@SeriesID", ParaFR.ItemGrpID)
                 .SqlParaAdd("@ItemID", ParaFR.ItemID)
                 .SqlParaAdd("@IsReturn", ParaFR.IsReturn)
-                ' A MenuID shorter than three characters throws here. The Catch swallows it, RunSP
-                ' returns False and Print exits with no message.
+                ' A MenuID shorter than three characters throws here. The Catch shows the error,
+                ' RunSP returns False and Print exits.
                 .SqlParaAdd("@TransID", MenuAllow.MenuID.Substring(0, 3))
                 .SqlParaAdd("@OutputName", JS_OutputName)
                 DataRpt = .ReturnDataTable
@@ -111,6 +111,7 @@ Public Class YP_rpt35Price
             ' Any exception also leaves IsOK False, so callers only see a Boolean.
             If Not DataRpt Is Nothing Then IsOK = True
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, Me.Text)
         End Try
         Return IsOK
     End Function
