@@ -111,11 +111,11 @@ Public Class YP_rpt36Ended
                 DataRpt = .ReturnDataTable
             End With
 
-            ' Returns True only when the procedure produced a table. Any exception is swallowed
-            ' and gives False, so Print stops without a message.
+            ' Returns True only when the procedure produced a table. Any exception is shown
+            ' and gives False, so Print stops.
             If DataRpt IsNot Nothing Then RunSP = True
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Function
