@@ -154,7 +154,7 @@ Public Class YP_rpt36Group
         Select Case e.Column.Name
             ' Shift 1 columns are gold and shift 2 columns are gray; setting both colours keeps
             ' the fill solid.
-            Case "SalaHourD1", "WorkHourN1", "WorkHour1", "SalaryAmtD1", "SalaryAmtN1", "SalaryAmt1"
+            Case "WorkHourD1", "WorkHourN1", "WorkHour1", "SalaryAmtD1", "SalaryAmtN1", "SalaryAmt1"
                 e.Appearance.BackColor = Color.LightGoldenrodYellow
                 e.Appearance.BackColor2 = Color.LightGoldenrodYellow
             Case "WorkHourD2", "WorkHourN2", "WorkHour2", "SalaryAmtD2", "SalaryAmtN2", "SalaryAmt2"
