@@ -70,8 +70,8 @@ Public Class YP_rpt36Package
 
         'Chay Stored
         DataRpt = New DataTable()
-        ' RunSP swallows any exception and returns False, so a failed fetch ends the report here
-        ' without a message.
+        ' RunSP shows any exception's message and returns False, so a failed fetch ends the report
+        ' here.
         If RunSP() = False Then Exit Sub
 
         'Xuat in
@@ -132,6 +132,7 @@ Public Class YP_rpt36Package
             If DataRpt IsNot Nothing Then bRunSP = True
 
         Catch ex As Exception
+            XtraMessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return bRunSP
     End Function
