@@ -127,9 +127,10 @@ Public Class YP_rpt36Split
             End With
 
             ' A null result or any exception returns False, and Print then stops without showing
-            ' anything.
+            ' the report.
             If DataRpt IsNot Nothing Then oReturn = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return oReturn
     End Function
