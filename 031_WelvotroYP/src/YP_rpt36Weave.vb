@@ -103,10 +103,11 @@ Public Class YP_rpt36Weave
 
             End With
 
-            ' Any exception is caught and leaves the result False, so Print stops without showing
-            ' anything.
+            ' Any exception is caught, its message is shown and the result stays False, so Print
+            ' stops without showing a report.
             If DataRpt IsNot Nothing Then bRunSP = True
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, Me.Text)
         End Try
 
         Return bRunSP
