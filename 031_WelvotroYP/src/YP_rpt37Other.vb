@@ -107,9 +107,10 @@ Public Class YP_rpt37Other
                 DataRpt = .ReturnDataTable
             End With
             ' Returns True only when a table came back. Any exception leaves RunSP False, and
-            ' Print then shows nothing.
+            ' Print then shows no report; the error message is shown to the user.
             If DataRpt IsNot Nothing Then RunSP = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 
