@@ -85,7 +85,7 @@ Public Class YP_rpt38Ended
     End Sub
 
     ''' <summary>
-    ''' Returns False when any exception is thrown, with nothing reported. A non-Nothing table
+    ''' Returns False when any exception is thrown, after showing its message. A non-Nothing table
     ''' counts as success even when it has no rows.
     ''' </summary>
     Public Function RunSP() As Boolean
@@ -108,7 +108,7 @@ Public Class YP_rpt38Ended
 
             If DataRpt IsNot Nothing Then bReturn = True
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return bReturn
     End Function
