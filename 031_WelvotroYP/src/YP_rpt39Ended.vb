@@ -76,8 +76,8 @@ Public Class YP_rpt39Ended
     End Sub
 
     ''' <summary>
-    ''' Returns False on a Nothing result or any exception. The exception is swallowed, so callers
-    ''' just stop silently.
+    ''' Returns False on a Nothing result or any exception. The exception message is shown to the
+    ''' user, and callers stop.
     ''' </summary>
     Public Function RunSP() As Boolean
         RunSP = False
@@ -102,6 +102,7 @@ Public Class YP_rpt39Ended
             If DataRpt Is Nothing Then Exit Function
             Return True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 
