@@ -78,7 +78,7 @@ Public Class YP_rpt39Group
 
     Function RunSP() As Boolean
         ' Any exception, including Substring on a MenuID shorter than 3 characters, ends as False
-        ' with no message.
+        ' after its message is shown.
         RunSP = False
         Try
             With JS_SVR
@@ -98,6 +98,7 @@ Public Class YP_rpt39Group
             ' An empty table still counts as success; only Nothing fails.
             If DataRpt IsNot Nothing Then RunSP = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 
