@@ -82,7 +82,7 @@ Public Class YP_rpt39Package
     Public Function RunSP() As Boolean
         RunSP = False
 
-        ' Any exception is swallowed and RunSP returns False, so Print stops without a message.
+        ' Any exception is shown to the user and RunSP returns False, so Print stops.
         Try
             With JS_Common.JS_SVR
                 .SqlCmdType = CommandType.StoredProcedure
@@ -103,6 +103,7 @@ Public Class YP_rpt39Package
             ' True only when a table came back; an empty table still counts as success.
             If Not Me.DataRpt Is Nothing Then RunSP = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 
