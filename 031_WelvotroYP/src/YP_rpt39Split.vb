@@ -67,7 +67,7 @@ Public Class YP_rpt39Split : Inherits JS_Form
         End Select
     End Sub
     ''' <summary>
-    ''' Any exception or a Nothing result returns False, and Print then stops without a message.
+    ''' Any exception is shown in a message and returns False; a Nothing result returns False, and Print then stops.
     ''' </summary>
     Public Function RunSP() As Boolean
         Dim Ok As Boolean = False
@@ -91,6 +91,7 @@ Public Class YP_rpt39Split : Inherits JS_Form
             End With
             If DataRpt Is Nothing = False Then Ok = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
         Return Ok
