@@ -54,7 +54,7 @@ Public Class YP_rpt39Weave
         End With
 
         DataRpt = New DataTable
-        ' On failure Print stops silently, and DataRpt stays an empty table.
+        ' On failure Print stops after the error is shown, and DataRpt stays an empty table.
         If RunSP() = False Then Exit Sub
 
         Select Case iReturn
@@ -109,7 +109,7 @@ Public Class YP_rpt39Weave
                 RunSP = True
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 
