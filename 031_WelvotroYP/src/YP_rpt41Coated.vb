@@ -48,7 +48,7 @@ Public Class YP_rpt41Coated
         DataRpt = New DataTable
 
         ' RunSP yields False when the call throws or returns no table, and the screen then stays
-        ' as it was with no message.
+        ' as it was; a throw shows its message.
         If Not RunSP() = True Then Exit Sub
 
         Select Case iReturn
@@ -98,6 +98,7 @@ Public Class YP_rpt41Coated
             End With
             If DataRpt IsNot Nothing Then RunSP = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 
