@@ -171,9 +171,10 @@ Public Class YP_rpt41Truck
                 m_bResult = .ExecNonTrans
             End With
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
-        ' Any exception is swallowed and returned as False, so Print exits without loading data.
+        ' Any exception is shown to the user and returned as False, so Print exits without loading data.
         Return m_bResult
     End Function
 
