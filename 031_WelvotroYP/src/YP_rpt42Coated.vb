@@ -34,8 +34,8 @@ Public Class YP_rpt42Coated
             .OptionText = ""
         End With
         DataRpt = New DataTable
-        ' RunSP swallows any error and returns False, so a failed query shows nothing and
-        ' raises no message.
+        ' RunSP shows any error in a message and returns False, so a failed query shows
+        ' no result.
         If RunSP() = False Then Exit Sub
         'Gán kết quả đã tính toán từ SQL ở bảng tạm vào nguyên liệu Grid
         Select Case iReturn
@@ -78,6 +78,7 @@ Public Class YP_rpt42Coated
             End With
             If Not DataRpt Is Nothing Then RunSP = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 
