@@ -74,6 +74,7 @@ Public Class YP_rpt43Coated
             End With
             If Not DataRpt Is Nothing Then RunSP = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 #Region "Event"
