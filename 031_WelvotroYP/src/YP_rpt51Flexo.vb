@@ -108,7 +108,7 @@ Public Class YP_rpt51Flexo
     End Sub
 
     ''' <summary>
-    ''' Any exception is swallowed and reported as False, so Print stops without a message when the
+    ''' Any exception is shown to the user and reported as False, so Print stops when the
     ''' procedure fails.
     ''' </summary>
     Function RunSP() As Boolean
@@ -125,7 +125,7 @@ Public Class YP_rpt51Flexo
                 If Not ListData Is Nothing Then RunSP = True
             End With
         Catch ex As Exception
-
+            XtraMessageBox.Show(ex.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
     '------------------------------------
