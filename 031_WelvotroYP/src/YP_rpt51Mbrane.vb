@@ -55,8 +55,8 @@ Public Class YP_rpt51Mbrane
             .iData = 0
             .OptionText = ""
         End With
-        ' RunSP swallows exceptions and returns False, so a failed query leaves the current grid
-        ' and pivot untouched without any message.
+        ' RunSP shows the error and returns False, so a failed query leaves the current grid
+        ' and pivot untouched.
         If Not RunSP() Then Return
 
         Select Case iReturn
@@ -98,6 +98,7 @@ Public Class YP_rpt51Mbrane
                 If ListData IsNot Nothing Then RunSP = True
             End With
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
     Private Function TrackingExcel() As Boolean
