@@ -75,8 +75,7 @@ Public Class YP_rpt71Packing
         End With
 
         DataRpt = New DataTable
-        ' RunSP swallows every exception and returns False, so a failed run only stops here with
-        ' no message.
+        ' RunSP shows any exception to the user and returns False, so a failed run stops here.
         If RunSP() = False Then Exit Sub
         ' Runs for every mode, so the grid is refilled and the options panel auto-hidden before
         ' the pivot or print preview. Grid mode (2) needs nothing more.
@@ -134,6 +133,7 @@ Public Class YP_rpt71Packing
                 RunSP = .ExecNonTrans
             End With
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, Me.Text)
         End Try
     End Function
     Private Sub Me_Load(sender As Object, e As EventArgs) Handles Me.Load
