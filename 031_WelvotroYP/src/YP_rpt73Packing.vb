@@ -95,7 +95,7 @@ Public Class YP_rpt73Packing
         DockPanel1.Visibility = DevExpress.XtraBars.Docking.DockVisibility.Hidden
     End Sub
     Function RunSP() As Boolean
-        ' Any exception is swallowed and yields False, so Print stops without a message.
+        ' Any exception is shown to the user and yields False, so Print stops.
         RunSP = False
         Try
             With JS_SVR
@@ -107,7 +107,7 @@ Public Class YP_rpt73Packing
                 RunSP = .ExecNonTrans
             End With
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
     Private Sub Me_Load(sender As Object, e As EventArgs) Handles Me.Load
