@@ -61,7 +61,7 @@ Public Class YP_rpt81General
             .OptionText = ""
         End With
 
-        ' Any exception inside RunSP only turns into False, so nothing is shown.
+        ' Any exception inside RunSP is shown to the user and turns into False.
         If Not RunSP() Then Exit Sub
 
         Select Case iReturn
@@ -113,7 +113,7 @@ Public Class YP_rpt81General
                 If Not ListData Is Nothing Then RunSP = True
             End With
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 
