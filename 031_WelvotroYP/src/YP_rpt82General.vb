@@ -99,11 +99,12 @@ Public Class YP_rpt82General
                 '--------------------------------------------------
                 .SqlParaAdd("@OutputName", JS_Common.JS_OutputName)
                 ListData = .ReturnDataTable()
-                ' Any exception is swallowed and leaves the result False, so Print stops without a
-                ' message.
+                ' Any exception is shown to the user and leaves the result False, so Print stops
+                ' after the message.
                 If Not ListData Is Nothing Then RunSP = True
             End With
         Catch ex As Exception
+            XtraMessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 
