@@ -95,10 +95,11 @@ Public Class YP_rpt83General
                 .SqlParaAdd("@OutputName", JS_OutputName)
                 DataFR = .ReturnDataTable()
             End With
-            ' Any non-null table counts as success, even with zero rows; an exception is swallowed
-            ' and gives False, so the caller stops with no message.
+            ' Any non-null table counts as success, even with zero rows; an exception is shown
+            ' to the user and gives False, so the caller stops.
             If DataFR IsNot Nothing Then bRunSP = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return bRunSP
     End Function
