@@ -18,8 +18,8 @@ Public Class YP_clsDailyWorkEnd
         Daily = New YP_clsDailyList
     End Sub
     ''' <summary>
-    ''' Returns True only when a table comes back. Any exception is swallowed and yields False,
-    ''' so callers cannot tell an error from an empty result.
+    ''' Returns True only when a table comes back. Any exception is traced, clears ItemData and
+    ''' yields False, as a failed call does.
     ''' </summary>
     Public Function ItemLoad() As Boolean
         Dim bRes = False
@@ -38,6 +38,8 @@ Public Class YP_clsDailyWorkEnd
             End With
             If ItemData IsNot Nothing Then bRes = True
         Catch ex As Exception
+            ItemData = Nothing
+            System.Diagnostics.Trace.TraceError(ex.ToString())
         End Try
         Return bRes
     End Function
@@ -163,6 +165,8 @@ Public Class YP_clsDailyWorkSplit
             End With
             If ItemData IsNot Nothing Then bRes = True
         Catch ex As Exception
+            ItemData = Nothing
+            System.Diagnostics.Trace.TraceError(ex.ToString())
         End Try
         Return bRes
     End Function
