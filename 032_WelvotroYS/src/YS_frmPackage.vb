@@ -173,7 +173,7 @@ Public Class YS_frmPackage
 
         Dim drPosition As DataRow
         drPosition = List.ListPosition()
-        If drPosition("QtyPair") < 0 Then
+        If drPosition("QtyPair") <= 0 Then
             JS_ActionBar1.MsgSet = "Số lượng hàng đóng thùng phải >0"
             Return False
         End If
@@ -694,7 +694,7 @@ Public Class YS_frmPackage
         Select Case iStatus
             Case 2
 
-                If List.ListCount() < 1 Then
+                If List.ListCount() <= 1 Then
                     iStatus = 0
                 Else
                     iStatus = 1
