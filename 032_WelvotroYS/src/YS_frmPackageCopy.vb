@@ -45,7 +45,7 @@ Public Class YS_frmPackageCopy
         Dim No As Decimal = PackNo2
         ' Both ends are included, so 5 to 7 makes three copies, and equal fields make exactly one.
         While No <= PackNo3
-            Copy(No) ' Chép dữ liệu sang PackNo cần sao chép đến
+            If Not Copy(No) Then Exit Sub ' Chép dữ liệu sang PackNo cần sao chép đến
             No += 1
         End While
         DialogResult = System.Windows.Forms.DialogResult.OK
