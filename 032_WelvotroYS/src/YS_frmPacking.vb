@@ -473,6 +473,7 @@ Public Class YS_frmPacking
 
 Err_:
                 Call JS_WaitFormClose()
+                If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation)
             End If
         End With
 
@@ -503,6 +504,7 @@ Err_:
 
 Err_:
                 Call JS_WaitFormClose()
+                If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation)
             End If
         End With
 
