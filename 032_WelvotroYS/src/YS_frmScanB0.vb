@@ -5,6 +5,7 @@ Imports Welvotro.AP
 Public Class YS_frmScanB0
 
     Private Property List As New YS_clsScanB
+    Private pFooterFont As Font
 
 #Region " Ini các thành phần trên Form "
 
@@ -141,9 +142,16 @@ Public Class YS_frmScanB0
         iStatus = IIf(List.ListCount > 0, 1, 0)
     End Sub
 
+    Private Sub Me_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        If pFooterFont IsNot Nothing Then
+            pFooterFont.Dispose()
+            pFooterFont = Nothing
+        End If
+    End Sub
+
     Private Sub dgvList_CustomDrawFooterCell(ByVal sender As Object, ByVal e As DevExpress.XtraGrid.Views.Grid.FooterCellCustomDrawEventArgs) Handles dgvList.CustomDrawFooterCell
-        Dim pFont As New Font(e.Appearance.GetFont.FontFamily, 22, FontStyle.Bold)
-        e.Appearance.Font = pFont
+        If pFooterFont Is Nothing Then pFooterFont = New Font(e.Appearance.GetFont.FontFamily, 22, FontStyle.Bold)
+        e.Appearance.Font = pFooterFont
         dgvList.FooterPanelHeight = 45
         e.Appearance.ForeColor = Color.Red
     End Sub
