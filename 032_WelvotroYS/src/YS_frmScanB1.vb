@@ -1,6 +1,7 @@
 Public Class YS_frmScanB1
     Inherits Libs.JS_Form
     Private Property List As YS_clsScanB = New YS_clsScanB
+    Private footerFont As Font
 #Region "Initialize"
     Private Sub IniGrid()
         dgcList.Dock = DockStyle.Fill
@@ -113,6 +114,12 @@ Public Class YS_frmScanB1
         FindBar()
         slkStoreID.Focus()
     End Sub
+    Private Sub Me_Disposed(sender As Object, e As System.EventArgs) Handles MyBase.Disposed
+        If footerFont IsNot Nothing Then
+            footerFont.Dispose()
+            footerFont = Nothing
+        End If
+    End Sub
     Private Sub Me_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         Select Case e.KeyData
             Case Keys.F6
@@ -126,7 +133,8 @@ Public Class YS_frmScanB1
         iStatus = IIf(List.ListCount > 0, 1, 0)
     End Sub
     Private Sub dgvList_CustomDrawFooterCell(ByVal sender As Object, ByVal e As DevExpress.XtraGrid.Views.Grid.FooterCellCustomDrawEventArgs) Handles dgvList.CustomDrawFooterCell
-        Dim fn As Font = New Font(e.Appearance.GetFont.FontFamily, 22, FontStyle.Bold)
+        If footerFont Is Nothing Then footerFont = New Font(e.Appearance.GetFont.FontFamily, 22, FontStyle.Bold)
+        Dim fn As Font = footerFont
         e.Appearance.Font = fn
         ' Height of 45 fits the 22pt bold footer font.
         dgvList.FooterPanelHeight = 45
