@@ -4,6 +4,7 @@ Imports DevExpress.XtraGrid.Views
 
 Public Class YS_frmScanB2
     Private Property List As New YS_clsScanB
+    Private footerFont As Font
     Private Sub IniGrid()
         dgcList.Dock = DockStyle.Fill
 
@@ -108,8 +109,8 @@ Public Class YS_frmScanB2
         iStatus = IIf(List.ListCount > 0, 1, 0)
     End Sub
     Private Sub dgvList_CustomDrawFooterCell(ByVal sender As Object, ByVal e As DevExpress.XtraGrid.Views.Grid.FooterCellCustomDrawEventArgs) Handles dgvList.CustomDrawFooterCell
-        Dim fnt As New Font(e.Appearance.GetFont().FontFamily, 22.0F, FontStyle.Bold)
-        e.Appearance.Font = fnt
+        If footerFont Is Nothing Then footerFont = New Font(e.Appearance.GetFont().FontFamily, 22.0F, FontStyle.Bold)
+        e.Appearance.Font = footerFont
         ' The footer is made 45 high to fit the 22pt bold text.
         dgvList.FooterPanelHeight = 45
         e.Appearance.ForeColor = Color.Red
@@ -120,6 +121,9 @@ Public Class YS_frmScanB2
         IniGrid()
         FindBar()
         slkStoreID.Focus()
+    End Sub
+    Private Sub Me_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        If footerFont IsNot Nothing Then footerFont.Dispose() : footerFont = Nothing
     End Sub
     Private Sub Me_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         Select Case e.KeyData
