@@ -109,9 +109,12 @@ Public Class YS_frmScanP0
         iStatus = IIf(List.ListCount > 0, 1, 0)
     End Sub
 
+    Private _footerFont As Font
     Private Sub dgvList_CustomDrawFooterCell(sender As Object, e As FooterCellCustomDrawEventArgs) Handles dgvList.CustomDrawFooterCell
-        Dim _font As New Font(e.Appearance.GetFont.FontFamily, 22, FontStyle.Bold)
-        e.Appearance.Font = _font
+        If _footerFont Is Nothing Then
+            _footerFont = New Font(e.Appearance.GetFont.FontFamily, 22, FontStyle.Bold)
+        End If
+        e.Appearance.Font = _footerFont
         ' Taller footer to fit the 22pt bold font.
         dgvList.FooterPanelHeight = 45
         e.Appearance.ForeColor = Color.Red
