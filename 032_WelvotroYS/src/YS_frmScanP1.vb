@@ -2,6 +2,7 @@ Imports Welvotro.Libs
 Public Class YS_frmScanP1
     Inherits Welvotro.Libs.JS_Form
     Private Property List As New YS_clsScanP
+    Private fntFooter As Font
     Private Sub IniGrid()
         dgcList.Dock = DockStyle.Fill
         Dim clsGrid As New JS_GridLayout With {
@@ -104,6 +105,12 @@ Public Class YS_frmScanP1
         FindBar()
         slkStoreID1.Focus()
     End Sub
+    Private Sub Me_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
+        If fntFooter IsNot Nothing Then
+            fntFooter.Dispose()
+            fntFooter = Nothing
+        End If
+    End Sub
     Private Sub Me_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
         Select Case e.KeyData
             Case Keys.F6
@@ -114,8 +121,8 @@ Public Class YS_frmScanP1
         iStatus = IIf(List.ListCount() > 0, 1, 0)
     End Sub
     Private Sub dgvList_CustomDrawFooterCell(sender As Object, e As DevExpress.XtraGrid.Views.Grid.FooterCellCustomDrawEventArgs) Handles dgvList.CustomDrawFooterCell
-        Dim fnt = New Font(e.Appearance.GetFont.FontFamily, 22, FontStyle.Bold)
-        e.Appearance.Font = fnt
+        If fntFooter Is Nothing Then fntFooter = New Font(e.Appearance.GetFont.FontFamily, 22, FontStyle.Bold)
+        e.Appearance.Font = fntFooter
         dgvList.FooterPanelHeight = 45
         e.Appearance.ForeColor = Color.Red
     End Sub
