@@ -146,7 +146,7 @@ Public Class YS_frmScanP2
     End Sub
 
     Private Sub dgvList_CustomDrawFooterCell(sender As Object, e As DevExpress.XtraGrid.Views.Grid.FooterCellCustomDrawEventArgs) Handles dgvList.CustomDrawFooterCell
-        Dim f As New Font(e.Appearance.GetFont.FontFamily, 22, FontStyle.Bold)
+        Static f As New Font(e.Appearance.GetFont.FontFamily, 22, FontStyle.Bold)
         e.Appearance.Font = f
         ' Raised so the 22pt bold totals fit in the footer.
         dgvList.FooterPanelHeight = 45
