@@ -129,6 +129,8 @@ Public Class YS_rpt3Package
                 End If
             End With
         Catch ex As Exception
+            bRunSP = False
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
 
