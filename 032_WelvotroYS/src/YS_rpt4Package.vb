@@ -39,7 +39,7 @@ Public Class YS_rpt4Package
             .iData = 0
             .OptionText = AP_ObjectListed1.TextSelected & AP_StoreListed1.TextSelected
         End With
-        ' Any exception inside RunSP is caught there, so a failure ends here with nothing shown.
+        ' Any exception inside RunSP is caught and reported there, so a failure ends here.
         If RunSP() = False Then Exit Sub
         ' 1 opens the print preview, 2 the grid, 3 the pivot.
         Select Case iReturn
@@ -108,6 +108,8 @@ Public Class YS_rpt4Package
                 End If
             End With
         Catch ex As Exception
+            RunSP = False
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 
