@@ -82,7 +82,7 @@ Public Class YS_rpt6Package
     Public Property ParaFR() As New JS_ParaFR
     ''' <summary>
     ''' Returns False on any exception or a null table, and Print then stops without showing
-    ''' anything.
+    ''' the report. An exception's message is shown to the user.
     ''' </summary>
     Public Function RunSP() As Boolean
         RunSP = False
@@ -105,6 +105,7 @@ Public Class YS_rpt6Package
             End With
             If Not Data Is Nothing Then RunSP = True
         Catch ex As Exception
+            Windows.Forms.MessageBox.Show(ex.Message, Me.Text, Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Error)
         End Try
     End Function
 
