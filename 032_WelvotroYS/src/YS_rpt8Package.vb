@@ -100,10 +100,11 @@ Public Class YS_rpt8Package
                 .SqlParaAdd("@OutputName", JS_Common.JS_OutputName)
                 Data = .ReturnDataTable()
             End With
-            ' Returns False when the call throws or yields Nothing. The exception is swallowed, so
-            ' Print exits without a message.
+            ' Returns False when the call throws or yields Nothing. The exception message is shown
+            ' before Print exits.
             If Not (Data Is Nothing) Then RunSP = True
         Catch ex As Exception
+            XtraMessageBox.Show(ex.Message, Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Function
