@@ -111,6 +111,7 @@ Public Class YS_slkObject
                 SearchX.EditValue = frm.EntryID
             End If
         End If
+        frm.Dispose()
 
     End Sub
 
