@@ -115,6 +115,7 @@ Public Class YS_slkStore
                 If Search IsNot Nothing Then Search.Text = .EntryID Else SearchX.EditValue = .EntryID
             End If
         End With
+        frmFind.Dispose()
     End Sub
 End Class
 
@@ -208,6 +209,7 @@ Public Class YS_slkItem
                 If Search IsNot Nothing Then Search.Text = .EntryID Else SearchX.EditValue = .EntryID
             End If
         End With
+        frmFind.Dispose()
     End Sub
 
 End Class
@@ -301,6 +303,7 @@ Public Class YS_slkColor
                 If Search IsNot Nothing Then Search.Text = .EntryID Else SearchX.EditValue = .EntryID
             End If
         End With
+        frmFind.Dispose()
     End Sub
 
 End Class
@@ -394,6 +397,7 @@ Public Class YS_slkSize
                 If Search IsNot Nothing Then Search.Text = .EntryID Else SearchX.EditValue = .EntryID
             End If
         End With
+        frmFind.Dispose()
     End Sub
 
 End Class
