@@ -95,6 +95,8 @@ Public Class YS_rpt5Packing
                 End If
             End With
         Catch ex As Exception
+            bRunSP = False
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return bRunSP
     End Function
