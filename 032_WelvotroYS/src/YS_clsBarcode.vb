@@ -211,6 +211,7 @@ Public Class YS_clsBarcode
             .ParaFR.MenuID = MenuID
             .ParaFR.SessionID = SessionID
             .ShowDialog()
+            .Dispose()
         End With
     End Sub
 End Class

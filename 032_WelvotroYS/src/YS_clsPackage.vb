@@ -237,6 +237,7 @@ Public Class YS_clsPackage
             .ParaFR.MenuID = MenuID
             .ParaFR.SessionID = SessionID
             .ShowDialog()
+            .Dispose()
         End With
     End Sub
 

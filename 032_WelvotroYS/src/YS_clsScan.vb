@@ -259,6 +259,7 @@ Public Class YS_clsPacking
             .ParaFR.SessionID = row("MRowID")
             .ParaFR.EntryID = row("InvoiceNo")
             .ShowDialog()
+            .Dispose()
         End With
     End Sub
 
