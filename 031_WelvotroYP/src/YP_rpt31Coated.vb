@@ -202,7 +202,7 @@ Public Class YP_rpt31Coated
         If e.RowHandle < 0 Then Exit Sub
         ' QtyUM1 is always shaded and returns. Only DevDate falls through to the overdue check,
         ' and every other column returns unchanged.
-        Select Case e.Column.Name
+        Select Case e.Column.FieldName
             Case "QtyUM1"
                 e.Appearance.BackColor = Color.LightGoldenrodYellow
                 e.Appearance.BackColor2 = Color.LightGoldenrodYellow

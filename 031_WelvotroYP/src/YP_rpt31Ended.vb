@@ -187,7 +187,7 @@ Public Class YP_rpt31Ended
         If e.Column Is Nothing Then Exit Sub
         ' Negative row handles are not data rows, so they are left undrawn.
         If e.RowHandle < 0 Then Exit Sub
-        Select Case e.Column.Name
+        Select Case e.Column.FieldName
             Case "QtyUM1"
                 e.Appearance.BackColor = Color.LightGoldenrodYellow
                 e.Appearance.BackColor2 = Color.LightGoldenrodYellow

@@ -175,7 +175,7 @@ Public Class YP_rpt31Flexo
         If e.Column Is Nothing Then Exit Sub
         ' Negative handles are group or special rows; only data rows are coloured.
         If e.RowHandle < 0 Then Exit Sub
-        Select Case e.Column.Name
+        Select Case e.Column.FieldName
             Case "QtyUM1"
                 e.Appearance.BackColor = Color.LightGoldenrodYellow
                 e.Appearance.BackColor2 = Color.LightGoldenrodYellow

@@ -213,7 +213,7 @@ Public Class YP_rpt31Mbrane : Inherits JS_Form
         ' Negative row handles are not data rows, so they keep the default look.
         If e.RowHandle < 0 Then Exit Sub
 
-        Select Case e.Column.Name
+        Select Case e.Column.FieldName
             Case "QtyUM1"
                 e.Appearance.BackColor = Color.LightGoldenrodYellow
                 e.Appearance.BackColor2 = Color.LightGoldenrodYellow

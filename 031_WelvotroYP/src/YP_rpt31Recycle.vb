@@ -217,7 +217,7 @@ Public Class YP_rpt31Recycle
         If e.Column Is Nothing Then Exit Sub
         ' Negative handles are group and header rows, which are left as they are.
         If e.RowHandle < 0 Then Exit Sub
-        Select Case e.Column.Name
+        Select Case e.Column.FieldName
 
             Case "QtyUM1"
                 e.Appearance.BackColor = Color.LightGoldenrodYellow

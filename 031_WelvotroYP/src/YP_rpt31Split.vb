@@ -187,7 +187,7 @@ Public Class YP_rpt31Split
         ' Negative handles are group and header rows; only data rows are tinted.
         If e.RowHandle < 0 Then Exit Sub
         '================================================================
-        Select Case e.Column.Name
+        Select Case e.Column.FieldName
             Case "QtyUM1"
                 e.Appearance.BackColor = Color.LightGoldenrodYellow
                 e.Appearance.BackColor2 = Color.LightGoldenrodYellow

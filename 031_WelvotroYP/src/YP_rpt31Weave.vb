@@ -289,7 +289,7 @@ Public Class YP_rpt31Weave
         ' Negative handles are group and header rows, so only data cells are coloured.
         If e.RowHandle < 0 Then Exit Sub
 
-        Select Case e.Column.Name
+        Select Case e.Column.FieldName
             Case "QtyUM1SS"
                 e.Appearance.BackColor = System.Drawing.Color.LightGoldenrodYellow
                 e.Appearance.BackColor2 = System.Drawing.Color.LightGoldenrodYellow

@@ -195,7 +195,7 @@ Public Class YP_rpt31Yarn
         Dim RowHandle As Integer = e.RowHandle
         ' Negative handles are not data rows, so only data cells get the highlight.
         If RowHandle < 0 Then Exit Sub
-        Select Case e.Column.Name
+        Select Case e.Column.FieldName
             Case "QtyUM1"
                 e.Appearance.BackColor = Color.LightGoldenrodYellow
                 e.Appearance.BackColor2 = Color.LightGoldenrodYellow

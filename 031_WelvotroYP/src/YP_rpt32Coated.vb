@@ -242,7 +242,7 @@ Public Class YP_rpt32Coated
         ' Negative handles are group and other non-data rows, so only data cells are tinted.
         If e.RowHandle < 0 Then Exit Sub
 
-        Select Case e.Column.Name
+        Select Case e.Column.FieldName
             Case "QtyUM1IV", "QtyUM2IV"
                 e.Appearance.BackColor = Color.LightGoldenrodYellow
                 e.Appearance.BackColor2 = Color.LightGoldenrodYellow

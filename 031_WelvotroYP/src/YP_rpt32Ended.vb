@@ -192,7 +192,7 @@ Public Class YP_rpt32Ended
         ' Negative handles are group and other non-data rows, so only data cells get the
         ' highlight.
         If e.RowHandle < 0 Then Exit Sub
-        Select Case e.Column.Name
+        Select Case e.Column.FieldName
             Case "QtyUM1IV", "QtyUM2IV"
                 e.Appearance.BackColor = System.Drawing.Color.LightGoldenrodYellow
                 e.Appearance.BackColor2 = System.Drawing.Color.LightGoldenrodYellow

@@ -210,7 +210,7 @@ Public Class YP_rpt32Package
         If e.Column Is Nothing Then Return
         ' Negative handles are group or special rows, which keep their normal colours.
         If e.RowHandle < 0 Then Return
-        Select Case e.Column.Name
+        Select Case e.Column.FieldName
             Case "QtyUM1IV", "QtyUM2IV"
                 CType(e, DevExpress.XtraGrid.Views.Base.CustomDrawEventArgs).Appearance.BackColor = Color.LightGoldenrodYellow
                 CType(e, DevExpress.XtraGrid.Views.Base.CustomDrawEventArgs).Appearance.BackColor2 = Color.LightGoldenrodYellow

@@ -208,8 +208,7 @@ Public Class YP_rpt32Recycle
         If e.Column Is Nothing Then Return
         ' Negative row handles are group or special rows, which keep their normal look.
         If e.RowHandle < 0 Then Return
-        Select Case e.Column.Name
-            ' This matches the column Name, not its field name.
+        Select Case e.Column.FieldName
             Case "QtyUM1IV"
                 e.Appearance.BackColor = Color.LightGoldenrodYellow
                 e.Appearance.BackColor2 = Color.LightGoldenrodYellow

@@ -209,7 +209,7 @@ Public Class YP_rpt32Split
         If e.Column Is Nothing Then Exit Sub
         ' Negative row handles are group and special rows. Only data cells are coloured.
         If e.RowHandle < 0 Then Exit Sub
-        Select Case e.Column.Name
+        Select Case e.Column.FieldName
             Case "QtyUM1IV", "QtyUM2IV"
                 e.Appearance.BackColor = Color.LightGoldenrodYellow
                 e.Appearance.BackColor2 = Color.LightGoldenrodYellow

@@ -221,7 +221,7 @@ Public Class YP_rpt32Weave
         If e.Column Is Nothing Then Exit Sub
         ' Negative handles are group and other non-data rows, which keep their normal colour.
         If e.RowHandle < 0 Then Exit Sub
-        Select Case e.Column.Name
+        Select Case e.Column.FieldName
             Case "QtyUM1IV", "QtyUM2IV"
                 e.Appearance.BackColor = Color.LightGoldenrodYellow
                 e.Appearance.BackColor2 = Color.LightGoldenrodYellow

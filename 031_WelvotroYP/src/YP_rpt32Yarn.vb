@@ -236,8 +236,7 @@ Public Class YP_rpt32Yarn
         ' Negative handles are not data rows, so only data cells get tinted.
         If 0 > e.RowHandle Then Exit Sub
 
-        ' The match is on the column Name, not the FieldName.
-        Select Case e.Column.Name
+        Select Case e.Column.FieldName
             Case "QtyUM1IV", "QtyUM2IV"
                 e.Appearance.BackColor = Color.LightGoldenrodYellow
                 e.Appearance.BackColor2 = Color.LightGoldenrodYellow

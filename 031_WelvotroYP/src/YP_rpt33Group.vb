@@ -158,8 +158,7 @@ Public Class YP_rpt33Group
         ' Negative handles are not data rows, so group and special rows keep their normal colour.
         If e.RowHandle < 0 Then Exit Sub
 
-        Select Case e.Column.Name
-            ' This matches the column Name, not its FieldName.
+        Select Case e.Column.FieldName
             Case "SalaHour", "SalaAmt"
                 e.Appearance.BackColor = Color.LightGoldenrodYellow
                 e.Appearance.BackColor2 = Color.LightGoldenrodYellow

@@ -208,8 +208,7 @@ Public Class YP_rpt36Ended
         ' Negative row handles are group and other non-data rows, which keep their default look.
         If e.RowHandle < 0 Then Exit Sub
         With e
-            ' Matches the column's Name, not its FieldName.
-            Select Case e.Column.Name
+            Select Case e.Column.FieldName
                 Case "SalaQty1"
                     .Appearance.BackColor = Color.LightGoldenrodYellow
                     .Appearance.BackColor2 = Color.LightGoldenrodYellow

@@ -151,7 +151,7 @@ Public Class YP_rpt36Group
         If e.Column Is Nothing Then Exit Sub
         ' Negative handles are group or special rows, so only data cells are coloured.
         If e.RowHandle < 0 Then Exit Sub
-        Select Case e.Column.Name
+        Select Case e.Column.FieldName
             ' Shift 1 columns are gold and shift 2 columns are gray; setting both colours keeps
             ' the fill solid.
             Case "WorkHourD1", "WorkHourN1", "WorkHour1", "SalaryAmtD1", "SalaryAmtN1", "SalaryAmt1"

@@ -230,8 +230,7 @@ Public Class YP_rpt36Package
         ' Negative row handles belong to group and other non-data rows, which keep their default
         ' colour.
         If e.RowHandle < 0 Then Exit Sub
-        Select Case e.Column.Name
-            ' This matches the column's Name, not its field name.
+        Select Case e.Column.FieldName
             Case "QtyUM1IV"
                 e.Appearance.BackColor = Color.LightGoldenrodYellow
                 e.Appearance.BackColor2 = Color.LightGoldenrodYellow

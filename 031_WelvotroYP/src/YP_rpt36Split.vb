@@ -239,9 +239,7 @@ Public Class YP_rpt36Split
         ' Negative handles are not data rows, such as group rows, so they keep the default colour.
         If e.RowHandle < 0 Then Return
 
-        Select Case e.Column.Name
-            ' This matches the column Name, not the field name, so renamed columns lose the
-            ' highlight.
+        Select Case e.Column.FieldName
             Case "QtyUM1IV", "QtyUM2IV"
                 e.Appearance.BackColor = System.Drawing.Color.LightGoldenrodYellow
                 e.Appearance.BackColor2 = System.Drawing.Color.LightGoldenrodYellow
