@@ -90,13 +90,14 @@ Public Class YP_rpt36Group
                 .SqlParaAdd("@IsReturn", ParaFR.IsReturn)
                 .SqlParaAdd("@UserID", JS_LoginID)
                 ' @TransID is the first three characters of MenuID; a shorter MenuID throws here,
-                ' which makes RunSP return False.
+                ' which RunSP shows before it returns False.
                 .SqlParaAdd("@TransID", Me.MenuAllow.MenuID.Substring(0, 3))
                 .SqlParaAdd("@OutputName", JS_OutputName)
                 DataRpt = .ReturnDataTable
             End With
             If DataRpt IsNot Nothing Then RunSP = True
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 
