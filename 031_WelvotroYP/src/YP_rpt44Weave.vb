@@ -114,6 +114,7 @@ Public Class YP_rpt44Weave
             If Not DataRpt Is Nothing Then RunSP = True
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
 

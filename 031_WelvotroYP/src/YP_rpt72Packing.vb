@@ -142,7 +142,7 @@ Public Class YP_rpt72Packing
         DockPanel1.Visibility = DevExpress.XtraBars.Docking.DockVisibility.AutoHide
     End Sub
     ''' <summary>
-    ''' Any exception is swallowed here and returned as False, so callers see only success or
+    ''' Any exception is shown to the user and returned as False, so callers see only success or
     ''' failure.
     ''' </summary>
     Public Function RunSP() As Boolean
@@ -159,7 +159,7 @@ Public Class YP_rpt72Packing
                 blRun = .ExecNonTrans
             End With
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return blRun
     End Function
@@ -179,7 +179,7 @@ Public Class YP_rpt72Packing
                 blRun = .ExecNonTrans
             End With
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         Return blRun
     End Function
