@@ -576,7 +576,7 @@ Public Class YP_frmWagePrice
     Private Sub JS_ActionBar1_ClickUndo(ByVal Sender As Object, ByVal e As System.EventArgs) Handles JS_ActionBar1.ClickUndo
         Select Case iStatus
             Case 2
-                If List.ListCount >= 1 Then
+                If List.ListCount > 1 Then
                     iStatus = 1
                 Else
                     iStatus = 0
