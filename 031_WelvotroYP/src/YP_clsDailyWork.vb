@@ -22,8 +22,8 @@ Public Class YP_clsDailyWorkMbrane
     End Sub
     '================================================================================
     Public Function ItemLoad() As Boolean
-        ' Any exception is swallowed, so False means either a failed call or no table returned. If
-        ' the call throws, ItemData keeps whatever table it held before.
+        ' Any exception is traced and clears ItemData, so False means either a failed call or no
+        ' table returned.
         ItemLoad = False
         Try
             With JS_SVR
@@ -42,6 +42,8 @@ Public Class YP_clsDailyWorkMbrane
             End With
             If ItemData IsNot Nothing Then ItemLoad = True
         Catch ex As Exception
+            ItemData = Nothing
+            System.Diagnostics.Trace.TraceError(ex.ToString())
         End Try
     End Function
     '================================================================================
@@ -142,8 +144,7 @@ Public Class YP_clsDailyWorkFlexo
     End Sub
     '================================================================================
     Public Function ItemLoad() As Boolean
-        ' As in the wrapping class, a swallowed exception leaves the earlier ItemData in place and
-        ' returns False.
+        ' As in the wrapping class, an exception is traced, clears ItemData and returns False.
         ItemLoad = False
         Try
             With JS_SVR
@@ -160,6 +161,8 @@ Public Class YP_clsDailyWorkFlexo
             End With
             If ItemData IsNot Nothing Then ItemLoad = True
         Catch ex As Exception
+            ItemData = Nothing
+            System.Diagnostics.Trace.TraceError(ex.ToString())
         End Try
     End Function
     '================================================================================
@@ -255,7 +258,7 @@ Public Class YP_clsDailyWorkRecycle
     End Sub
     '================================================================================
     Public Function ItemLoad() As Boolean
-        ' A swallowed exception leaves the earlier ItemData in place and returns False.
+        ' An exception is traced, clears ItemData and returns False.
         ItemLoad = False
         Try
             With JS_SVR
@@ -272,6 +275,8 @@ Public Class YP_clsDailyWorkRecycle
             End With
             If ItemData IsNot Nothing Then ItemLoad = True
         Catch ex As Exception
+            ItemData = Nothing
+            System.Diagnostics.Trace.TraceError(ex.ToString())
         End Try
     End Function
     '================================================================================

@@ -19,8 +19,8 @@ Public Class YP_clsDailyWorkCoated
     End Sub
 
     ''' <summary>
-    ''' Returns False when the call throws or gives no table; errors are swallowed, and on an
-    ''' exception ItemData keeps its earlier value.
+    ''' Returns False when the call throws or gives no table; an exception is traced and clears
+    ''' ItemData.
     ''' </summary>
     Public Function ItemLoad() As Boolean
         Dim IsOK As Boolean = False
@@ -42,6 +42,8 @@ Public Class YP_clsDailyWorkCoated
 
             If Not ItemData Is Nothing Then IsOK = True
         Catch ex As Exception
+            ItemData = Nothing
+            System.Diagnostics.Trace.TraceError(ex.ToString())
         End Try
 
         Return IsOK

@@ -32,6 +32,8 @@ Public Class YP_clsDailyWorkEmp
                 aFlag = True
             End If
         Catch Ex As Exception
+            EmpData = Nothing
+            System.Diagnostics.Trace.TraceError(Ex.ToString())
         End Try
         Return aFlag
     End Function

@@ -15,7 +15,7 @@ Public Class YP_clsDailyWorkPackage
 
     ''' <summary>
     ''' Returns False when the procedure throws or yields no table; the exception is not passed on,
-    ''' and ItemData then keeps whatever it held before.
+    ''' but traced, and ItemData is cleared.
     ''' </summary>
     Public Function ItemLoad() As Boolean
         Dim aFlag As Boolean = False
@@ -36,6 +36,8 @@ Public Class YP_clsDailyWorkPackage
                 aFlag = True
             End If
         Catch Ex As Exception
+            ItemData = Nothing
+            System.Diagnostics.Trace.TraceError(Ex.ToString())
         End Try
         Return aFlag
     End Function
