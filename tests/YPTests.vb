@@ -93,6 +93,21 @@ Public Class YPTests
         Assert.Equal(2, main.MdiChildren.OfType(Of YP_frmWageRate)().Count())
     End Sub
 
+    ' YPMR and YPMP: a new wage rate or wage price sheet undone on an empty list leaves no sheet to edit.
+    <Fact>
+    Public Sub WageSheets_AddUndoneOnAnEmptyListLeavesNothingToEdit()
+        Exec("DELETE d, w FROM YP_tblWageRate w LEFT JOIN YP_tblWageRateDetail d ON d.MRowID = w.MRowID WHERE w.TransID = 'YPM'")
+        Exec("DELETE i, p FROM YP_tblWagePrice p LEFT JOIN YP_tblWagePriceItem i ON i.MRowID = p.MRowID WHERE p.TransID = 'YPM'")
+        For Each code In {"YPMR", "YPMP"}
+            Dim screen = Session.Open(code)
+            Session.Press(screen, "btnAdd")
+            Using Session.Answer(DialogResult.Yes)
+                Session.Press(screen, "btnUndo")
+            End Using
+            Assert.False(Session.Find(Of Button)(screen, "btnEdit").Enabled, code)
+        Next
+    End Sub
+
     ' YPZC: each capacity category is a row; its daily quantity is saved and shown on reopening. A row whose two units are the
     ' same with two different quantities is refused, and nothing is saved.
     <Fact>
