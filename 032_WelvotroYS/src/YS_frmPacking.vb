@@ -375,7 +375,7 @@ Public Class YS_frmPacking
     Private Sub JS_ActionBar1_ClickUndo(ByVal Sender As Object, ByVal e As System.EventArgs) Handles JS_ActionBar1.ClickUndo
         Select Case iStatus
             Case 2
-                If List.ListCount < 1 Then
+                If List.ListCount <= 1 Then
                     iStatus = 0
                 Else
                     iStatus = 1
