@@ -821,6 +821,7 @@ Public Class YS_frmPackage
                 flpTools.HidePopup()
 L0:
                 JS_WaitFormClose()
+                If Err.Number <> 0 Then MsgBox(Err.Description, MsgBoxStyle.Exclamation)
             End If
         End With
         flpTools.Options.CloseOnOuterClick = True
