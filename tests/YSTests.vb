@@ -171,6 +171,20 @@ Public Class YSTests
                                        End Sub, Sub() Session.Press(screen, "btnPack"))
     End Sub
 
+    ' YSP and YSK: undoing an Add on an empty list leaves the screen empty, with nothing to edit.
+    <Theory>
+    <InlineData("YSP", "YS_tblPackage")>
+    <InlineData("YSK", "YS_tblPacking")>
+    Public Sub UndoOfAddOnAnEmptyList_LeavesItEmpty(code As String, table As String)
+        Exec("UPDATE " & table & " SET CreatorID = ''")
+        Dim screen = Session.Open(code)
+        Session.Press(screen, "btnAdd")
+        Using Session.Answer(DialogResult.Yes)
+            Session.Press(screen, "btnUndo")
+        End Using
+        Assert.Equal(0, CInt(CType(screen, JS_Form).iStatus))
+    End Sub
+
     ' YSV: a product barcode is taken in at once; an item's own barcode waits for the colour and size code; an unknown code is
     ' refused. Each box taken in is a row of the list.
     <Fact>
