@@ -747,10 +747,8 @@ Public Class YP_frmWagePrice
             dgcItem.DataSource = List.ItemData
             flpTools.HidePopup()
 Exception:
-            Dim iErr As Integer = Err.Number
-            Dim sErr As String = Err.Description
             JS_WaitFormClose()
-            If iErr <> 0 Then XtraMessageBox.Show(sErr)
+            If Err.Number <> 0 Then XtraMessageBox.Show(Err.Description)
         End If
         flpTools.Options.CloseOnOuterClick = True
     End Sub
