@@ -134,8 +134,7 @@ Public Class YS_frmScanB1
     End Sub
     Private Sub dgvList_CustomDrawFooterCell(ByVal sender As Object, ByVal e As DevExpress.XtraGrid.Views.Grid.FooterCellCustomDrawEventArgs) Handles dgvList.CustomDrawFooterCell
         If footerFont Is Nothing Then footerFont = New Font(e.Appearance.GetFont.FontFamily, 22, FontStyle.Bold)
-        Dim fn As Font = footerFont
-        e.Appearance.Font = fn
+        e.Appearance.Font = footerFont
         ' Height of 45 fits the 22pt bold footer font.
         dgvList.FooterPanelHeight = 45
         e.Appearance.ForeColor = Color.Red
