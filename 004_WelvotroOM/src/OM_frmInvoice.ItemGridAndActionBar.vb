@@ -73,11 +73,11 @@ Partial Public Class OM_frmInvoice
     End Function
     Private Sub GridItem()
         dgcItem.Dock = DockStyle.Fill
-        Dim t3 As New JS_GridLayout With {
+        Dim Layout As New JS_GridLayout With {
               .GridID = MenuAllow.MenuID & "I",
               .GridView = dgvItem
                   }
-        t3.Layout()
+        Layout.Layout()
         With dgvItem
             .DeliLocked = 1
             .OptionsBehavior.AllowAddRows = DefaultBoolean.True
@@ -90,13 +90,13 @@ Partial Public Class OM_frmInvoice
         End With
 
 
-        Dim t4 As JS_ComboX = TryCast(dgvItem.Columns("VatID").ColumnEdit, JS_ComboX)
-        Dim t5 As New CL_cmbVatList
+        Dim cmb As JS_ComboX = TryCast(dgvItem.Columns("VatID").ColumnEdit, JS_ComboX)
+        Dim vatList As New CL_cmbVatList
         ' Only VAT codes whose IsOutput is False are offered in the item grid.
-        Dim t6 = (From row In JS_dtVat Where row.Field(Of Boolean)("IsOutput") = False Select row)
-        With t5
-            .ComboX = t4
-            .DataSet(JS_Linq2Table(t6, JS_dtVat))
+        Dim vatRows = (From row In JS_dtVat Where row.Field(Of Boolean)("IsOutput") = False Select row)
+        With vatList
+            .ComboX = cmb
+            .DataSet(JS_Linq2Table(vatRows, JS_dtVat))
         End With
 
     End Sub
@@ -159,8 +159,8 @@ Partial Public Class OM_frmInvoice
 #Region " * Event edit * "
     Private Sub dgvItem_CellValueChanged(ByVal sender As Object, ByVal e As CellValueChangedEventArgs) Handles dgvItem.CellValueChanged
         If Not iStatus > 1 Then Exit Sub
-        Dim t3 As DataRow = dgvItem.GetDataRow(e.RowHandle)
-        If t3 Is Nothing Then Exit Sub
+        Dim dr As DataRow = dgvItem.GetDataRow(e.RowHandle)
+        If dr Is Nothing Then Exit Sub
         Select Case e.Column.Name
             Case "CostOM", "AmtBefVat", "AmtOfVat", "VatID"
                 ' The flag stops a nested call from recalculating while a calculation is running,
@@ -169,7 +169,7 @@ Partial Public Class OM_frmInvoice
                 On Error GoTo L0 : If Calc.IsCalculating Then Exit Sub
                 Calc.IsCalculating = True
 
-                Calc.CalcAmt(t3, e.Column.Name)
+                Calc.CalcAmt(dr, e.Column.Name)
 L0:
                 Calc.IsCalculating = False
 
@@ -316,21 +316,21 @@ L0:
         If iStatus = 1 Then
             Select Case e.Button.Properties.Tag
                 Case "Task"
-                    Dim t2 As New AP_clsTasks With {.MenuID = MenuAllow.MenuID, .MRowID = txtMRowID.Text, .EntryID = txtDocumentID.Text}
-                    AP_ShowTaskPanel(t2)
+                    Dim tasks As New AP_clsTasks With {.MenuID = MenuAllow.MenuID, .MRowID = txtMRowID.Text, .EntryID = txtDocumentID.Text}
+                    AP_ShowTaskPanel(tasks)
 
                 Case Else
-                    Dim t1 As New JS_ParaFR With {.MenuID = MenuAllow.MenuID, .BranchID = cmbBranchID.Text, .MRowID = txtMRowID.Text}
+                    Dim para As New JS_ParaFR With {.MenuID = MenuAllow.MenuID, .BranchID = cmbBranchID.Text, .MRowID = txtMRowID.Text}
                     ' With several records checked on the list page, one print session covers all
                     ' of them; otherwise only the current record is printed.
                     If tabList.SelectedTabPage.Name.Equals(pageList.Name) AndAlso dgvList.CheckSelection.SelectedCount > 1 Then
-                        t1.SessionID = ListPrt(MenuAllow.MenuID, dgvList, t1.SessionID, "MRowID")
+                        para.SessionID = ListPrt(MenuAllow.MenuID, dgvList, para.SessionID, "MRowID")
 
                     Else
-                        t1.SessionID = ""
+                        para.SessionID = ""
 
                     End If
-                    AP_ShowEntryPanel(t1, tabList)
+                    AP_ShowEntryPanel(para, tabList)
 
             End Select
 
@@ -355,7 +355,7 @@ L0:
         If sender.Tag.Equals("Deny") Then Exit Sub
 
         ' The ID is read before deleting because the current record changes afterwards.
-        Dim t2 As String = txtDocumentID.Text
+        Dim deletedID As String = txtDocumentID.Text
         If List.ListDel() Then
             List.ListBind.RemoveAt(JS_ActionBar1.PositionOld)
             List.ListData.AcceptChanges()
@@ -367,7 +367,7 @@ L0:
             If JS_ActionBar1.PositionOld < List.ListBind.Count Then List.ListBind.Position = JS_ActionBar1.PositionOld Else List.ListBind.MoveLast()
             If iStatus = 0 Then ItemLoad()
 
-            JS_ShowAlert(Me, String.Format("Đã xóa thành công chứng từ: {0}", t2), "Thông báo . . .")
+            JS_ShowAlert(Me, String.Format("Đã xóa thành công chứng từ: {0}", deletedID), "Thông báo . . .")
 
         End If
 
@@ -383,8 +383,8 @@ L0:
 
         ItemLoad()
         iStatus = 3
-        Dim t1 As DataRow = List.ListPosition
-        If Not List.Trans.IsApp Then t1("iApp") = 3
+        Dim dr As DataRow = List.ListPosition
+        If Not List.Trans.IsApp Then dr("iApp") = 3
     End Sub
     Private Sub JS_ActionBar1_ClickPrint(ByVal Sender As Object, ByVal e As EventArgs) Handles JS_ActionBar1.ClickPrint
         List.SessionID = ListPrt(MenuAllow.MenuID, dgvList, txtMRowID.Text, "MRowID")
@@ -434,8 +434,8 @@ L0:
 
                 Select Case List.Trans.iMsg
                     Case 1
-                        Dim t1 As New JS_ParaFR With {.MenuID = MenuAllow.MenuID, .BranchID = JS_BranchID, .MRowID = txtMRowID.Text}
-                        AP_ShowEntryMsg(t1, tabList)
+                        Dim para As New JS_ParaFR With {.MenuID = MenuAllow.MenuID, .BranchID = JS_BranchID, .MRowID = txtMRowID.Text}
+                        AP_ShowEntryMsg(para, tabList)
 
                     Case 2
 
