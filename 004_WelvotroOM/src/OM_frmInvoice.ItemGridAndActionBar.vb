@@ -117,9 +117,7 @@ Partial Public Class OM_frmInvoice
 
 
         With List.ItemData
-            Dim t3 As Integer = .Rows.Count - 1
-
-            For i As Integer = 0 To t3
+            For i As Integer = 0 To .Rows.Count - 1
                 .Rows(i).ClearErrors()
 
                 If .Rows(i)("VatID").Equals("") Then
