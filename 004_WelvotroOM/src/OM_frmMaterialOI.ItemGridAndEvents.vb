@@ -168,21 +168,21 @@ ShowResult:
                     ((From row In JS_dtAcct Where {0, 5}.Contains(row.Field(Of Byte)("iAccount")) Select row), JS_dtAcct))
         End With
 
-        Dim StoreZ3 As New CL_cmbStoreList
-        Dim StoreZ4 As New CL_cmbStoreList
-        Dim Store23 = TryCast(dgvItem.Columns("StoreID1").ColumnEdit, JS_ComboX)
-        Dim Store24 = TryCast(dgvItem.Columns("StoreID2").ColumnEdit, JS_ComboX)
-        With StoreZ3
+        Dim StoreList1 As New CL_cmbStoreList
+        Dim StoreList2 As New CL_cmbStoreList
+        Dim StoreCombo1 = TryCast(dgvItem.Columns("StoreID1").ColumnEdit, JS_ComboX)
+        Dim StoreCombo2 = TryCast(dgvItem.Columns("StoreID2").ColumnEdit, JS_ComboX)
+        With StoreList1
             .IsAllow = True
-            .ComboX = Store23
+            .ComboX = StoreCombo1
             ' StoreID1 offers only stores with iStore 2. StoreID2 offers stores with iStore 0, 1,
             ' 6, 7 or 8.
             .DataSet(JS_Data.JS_Linq2Table _
                     ((From row In JS_dtStore Where row.Field(Of Byte)("iStore") = 2 Select row), JS_dtStore))
         End With
-        With StoreZ4
+        With StoreList2
             .IsAllow = True
-            .ComboX = Store24
+            .ComboX = StoreCombo2
             .DataSet(JS_Data.JS_Linq2Table _
                     ((From row In JS_dtStore Where {0, 1, 6, 7, 8}.Contains(row.Field(Of Byte)("iStore")) Select row), JS_dtStore))
         End With
