@@ -42,20 +42,20 @@ Partial Public Class OM_frmProduct
     ''' the shared location table.
     ''' </summary>
     Private Sub Local_DataLoad()
-        Dim cls1 As New CL_slkLocalList
-        Dim cls2 As New CL_slkLocalList
+        Dim srcList As New CL_slkLocalList
+        Dim dstList As New CL_slkLocalList
 
         ' Both LocalID columns must use a JS_SearchX editor; otherwise src or dst is Nothing.
         Dim src As JS_SearchX = TryCast(dgvItemF.Columns("LocalID").ColumnEdit, JS_SearchX)
         Dim dst As JS_SearchX = TryCast(dgvItemS.Columns("LocalID").ColumnEdit, JS_SearchX)
 
-        cls1.SearchX = src
+        srcList.SearchX = src
         ' Each editor gets its own copy of JS_dtLocal, so the two lists do not share one table
         ' with each other or with JS_Common.
-        cls1.DataSet(JS_Common.JS_dtLocal.Copy())
+        srcList.DataSet(JS_Common.JS_dtLocal.Copy())
 
-        cls2.SearchX = dst
-        cls2.DataSet(JS_Common.JS_dtLocal.Copy())
+        dstList.SearchX = dst
+        dstList.DataSet(JS_Common.JS_dtLocal.Copy())
 
         ' Same once-only subscription as in Object_DataLoad. Because both editors call this
         ' method, refreshing either one reloads both lists.
