@@ -143,7 +143,7 @@ Partial Public Class OM_frmProduct
             Return False
         End If
 
-        Dim Boolean1 As Boolean = True
+        Dim IsOK As Boolean = True
         ' The sign of the product total decides the sign rule for every material row. A total of
         ' zero skips that check.
         Dim TotalQty1 As Decimal = CDec(dgvItemF.Columns("QtyUM1").SummaryItem.SummaryValue)
@@ -192,11 +192,11 @@ Partial Public Class OM_frmProduct
 
             If .HasErrors Then
                 tabDetail.SelectedTabPage = pageM
-                Boolean1 = False
+                IsOK = False
             End If
         End With
 
-        Return Boolean1
+        Return IsOK
     End Function
 
     Private Sub dgvItemM_CellValueChanged(sender As Object, e As DevExpress.XtraGrid.Views.Base.CellValueChangedEventArgs) Handles dgvItemM.CellValueChanged
@@ -297,7 +297,7 @@ Done:
         dgvItemV.ErrorReset()
 
 
-        Dim Boolean1 As Boolean = True
+        Dim IsOK As Boolean = True
         ' This check reads List.ItemFData. An empty table passes, and no AcceptChanges runs first.
         With List.ItemFData
             For Row As Integer = 0 To .Rows.Count - 1
@@ -328,10 +328,10 @@ Done:
 
             If .HasErrors Then
                 tabDetail.SelectedTabPage = pageV
-                Boolean1 = False
+                IsOK = False
             End If
         End With
 
-        Return Boolean1
+        Return IsOK
     End Function
 End Class
