@@ -17,8 +17,8 @@ Partial Public Class OM_frmMaterialOI
                 Dim objTask As New AP.AP_clsTasks
                 With objTask
                     .MenuID = MenuAllow.MenuID
-                    .MRowID = CStr(txtMRowID.Text)
-                    .EntryID = CStr(txtDocumentID.Text)
+                    .MRowID = txtMRowID.Text
+                    .EntryID = txtDocumentID.Text
                 End With
                 AP.Func.AP_ShowTaskPanel(objTask)
             Case "UDS"
@@ -43,7 +43,7 @@ Partial Public Class OM_frmMaterialOI
                     {
                         .MenuID = MenuAllow.MenuID,
                         .OptionText = Me.Text,
-                        .BranchID = cmbBranchID.Text, .MRowID = CStr(txtMRowID.Text)
+                        .BranchID = cmbBranchID.Text, .MRowID = txtMRowID.Text
                     }
                 ' Several rows checked on the list tab are printed together under a list session.
                 ' Otherwise SessionID is emptied and only MRowID identifies the document.
@@ -76,7 +76,7 @@ Partial Public Class OM_frmMaterialOI
     Private Sub JS_ActionBar1_ClickDel(sender As Object, e As EventArgs) Handles JS_ActionBar1.ClickDel
         '--------------------------------------------------------------------------------------
         If sender.Tag.Equals("Deny") Then Return
-        Dim sTask As String = CStr(txtDocumentID.Text)
+        Dim sTask As String = txtDocumentID.Text
         If List.ListDel Then
             ' PositionOld is the row that was selected before the delete, so that is the row
             ' removed from the binding.
@@ -119,7 +119,7 @@ Partial Public Class OM_frmMaterialOI
 
     Private Sub JS_ActionBar1_ClickPrint(Sender As Object, e As EventArgs) Handles JS_ActionBar1.ClickPrint
         '--------------------------------------------------------------------------------------------------
-        List.SessionID = AP.Func.ListPrt(MenuAllow.MenuID, dgvList, CStr(txtMRowID.Text), "MRowID")
+        List.SessionID = AP.Func.ListPrt(MenuAllow.MenuID, dgvList, txtMRowID.Text, "MRowID")
         List.ListPrint()
     End Sub
 
@@ -149,14 +149,14 @@ Partial Public Class OM_frmMaterialOI
             ' iStatus is 2 when adding and 3 when editing, so this tells DevSave which of the two
             ' it is.
             .iSave = iStatus
-            .MRowID = CStr(txtMRowID.Text)
+            .MRowID = txtMRowID.Text
             .DevTruckID = slkDevTruckID.Text
-            .DevShipper = CStr(txtDevShipper.Text)
-            .DevReceiver = CStr(txtDevReceiver.Text)
-            .DevDriver = CStr(txtDevDriver.Text)
-            .DevAddr = CStr(txtDevAddr.Text)
-            .DevTel = CStr(txtDevTel.Text)
-            .DevWeigh = CStr(txtDevWeigh.Text)
+            .DevShipper = txtDevShipper.Text
+            .DevReceiver = txtDevReceiver.Text
+            .DevDriver = txtDevDriver.Text
+            .DevAddr = txtDevAddr.Text
+            .DevTel = txtDevTel.Text
+            .DevWeigh = txtDevWeigh.Text
             .InvDate = cldDocumentDate.DateTime
             If Not .DevSave() Then Return
         End With
@@ -174,7 +174,7 @@ Partial Public Class OM_frmMaterialOI
                             {
                                 .MenuID = MenuAllow.MenuID,
                                 .BranchID = JS_Common.JS_BranchID,
-                                .MRowID = CStr(txtMRowID.Text)
+                                .MRowID = txtMRowID.Text
                             }
                         AP.Func.AP_ShowEntryMsg(frmFR, tabList)
                     Case 2
@@ -331,7 +331,7 @@ Partial Public Class OM_frmMaterialOI
             txtMOID.Text = drwISS("MOID")
             txtIRID.Text = drwISS("RSID")
         End If
-        List.InfoIS_Get(CStr(txtIRID.Text), CStr(txtMOID.Text))
+        List.InfoIS_Get(txtIRID.Text, txtMOID.Text)
         For Each drwItem As DataRow In List.ItemData.Rows
             With drwItem
                 ' LocalID1 is cleared on every line after a scan load.
@@ -399,7 +399,7 @@ ErrLine:
             List.SessionID = JS_Funs.JS_NewID
             If Not List.ItemSave() Then Return
         Else
-            List.SessionID = CStr(txtMRowID.Text)
+            List.SessionID = txtMRowID.Text
         End If
         flpTools.Options.CloseOnOuterClick = False
         AP.Func.AP_ShowItemBal(List.SessionID, MenuAllow.MenuID)
@@ -411,7 +411,7 @@ ErrLine:
         If JS_Funs.JS_ErrorValidate(txtMOID, "") Then Return
         flpTools.Options.CloseOnOuterClick = False
         ' The typed order number is used as the session key for the order load.
-        List.SessionID = CStr(txtMOID.Text)
+        List.SessionID = txtMOID.Text
         Call MO_Load()
         flpTools.Options.CloseOnOuterClick = True
     End Sub
@@ -421,7 +421,7 @@ ErrLine:
         If JS_Funs.JS_ErrorValidate(txtIRID, "") Then Return
         flpTools.Options.CloseOnOuterClick = False
         ' The typed receipt number is used as the session key for the receipt load.
-        List.SessionID = CStr(txtIRID.Text)
+        List.SessionID = txtIRID.Text
         Call IR_Load()
         flpTools.Options.CloseOnOuterClick = True
     End Sub
@@ -455,7 +455,7 @@ ErrLine:
                 .TransID2 = MenuAllow.MenuID,
                 .ObjectID = slkObjectID.Text,
                 .StageID = cmbStageID.Text,
-                .MRowID = CStr(txtMRowID.Text),
+                .MRowID = txtMRowID.Text,
                 .MODate = cldDocumentDate.DateTime
             }
         If frmFind.ShowDialog(Me) = DialogResult.OK Then
@@ -474,7 +474,7 @@ ErrLine:
         Dim frmFind As New MM.MM_frmMaterialGIR With
             {
                 .TransID2 = List.Trans.TransID,
-                .MRowID = CStr(txtMRowID.Text),
+                .MRowID = txtMRowID.Text,
                 .ObjectID = slkObjectID.Text,
                 .IRDate = cldDocumentDate.DateTime
             }
@@ -505,7 +505,7 @@ ErrLine:
             txtIRID.Text = drwISS("RSID")
         End If                                                      'End drwISS <> nothing
         ' InfoIS_Get uses the box values, which may have just been filled from the returned row.
-        List.InfoIS_Get(CStr(txtIRID.Text), CStr(txtMOID.Text))
+        List.InfoIS_Get(txtIRID.Text, txtMOID.Text)
         For Each drwItem As DataRow In List.ItemData.Rows
             With drwItem
                 ' Quantities are recalculated on every line after loading from the order.
@@ -527,7 +527,7 @@ ErrLine:
             txtMOID.Text = drwISS("MOID")
             txtIRID.Text = drwISS("RSID")
         End If                                                      'End drwISS <> nothing
-        List.InfoIS_Get(CStr(txtIRID.Text), CStr(txtMOID.Text))
+        List.InfoIS_Get(txtIRID.Text, txtMOID.Text)
         For Each drwItem As DataRow In List.ItemData.Rows
             With drwItem
                 CalcIM.CalcQty(drwItem, "QtyUM1")

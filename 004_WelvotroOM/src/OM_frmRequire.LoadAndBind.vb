@@ -269,7 +269,7 @@ Partial Public Class OM_frmRequire
             .IsAllow = True
             .Info.iSave = iStatus
             .Info.Trans.TransID = MenuAllow.MenuID
-            .Info.MRowID = CStr(txtMRowID.Text)
+            .Info.MRowID = txtMRowID.Text
             .Info.BranchID = cmbBranchID.Text
             .Info.DocumentDate = cldRequireDate.DateTime
             .ActionBarGet()
