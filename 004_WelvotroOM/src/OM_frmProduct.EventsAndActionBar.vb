@@ -18,7 +18,7 @@ Partial Public Class OM_frmProduct : Inherits JS_Form
         ' iStatus is 0 for an empty list, 1 for viewing, 2 for adding and 3 for editing; grid
         ' edits are only acted on while adding or editing.
         If iStatus <= 1 Then Exit Sub
-        Dim dr As DataRow = DirectCast(dgvItemV, GridView).GetDataRow(e.RowHandle)
+        Dim dr As DataRow = dgvItemV.GetDataRow(e.RowHandle)
         If dr Is Nothing Then Exit Sub
         Select Case e.Column.Name
             Case "FItemID"
@@ -50,7 +50,7 @@ Partial Public Class OM_frmProduct : Inherits JS_Form
                 If CalcF.IsCalculating Then Exit Sub
                 CalcF.IsCalculating = True
                 CalcF.CalcQty(dr, e.Column.Name)
-                DirectCast(dgvItemV, GridView).UpdateSummary()
+                dgvItemV.UpdateSummary()
 Line1:
                 CalcF.IsCalculating = False
         End Select
@@ -63,7 +63,7 @@ Line1:
         End With
     End Sub
     Private Sub dgvItemV_ShowingEditor(sender As Object, e As CancelEventArgs) Handles dgvItemV.ShowingEditor
-        Dim dr As DataRow = DirectCast(dgvItemV, GridView).GetDataRow(dgvItemV.FocusedRowHandle)
+        Dim dr As DataRow = dgvItemV.GetDataRow(dgvItemV.FocusedRowHandle)
         If dr Is Nothing Then Exit Sub
         ' Rows with iLocked above 1 are read-only; values 0 and 1 stay editable.
         If dr.Item("iLocked") > 1 Then
