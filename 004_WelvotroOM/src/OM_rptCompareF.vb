@@ -292,12 +292,12 @@ Public Class OM_rptCompareF
     Private Sub dgbGrid_RowCellClick(sender As Object, e As RowCellClickEventArgs) Handles dgbGrid.RowCellClick
         ' Acts on double-click only; negative row handles are group rows and are skipped.
         If e.Clicks <= 1 Then Return
-        If CType(e, RowClickEventArgs).RowHandle >= 0 Then
+        If e.RowHandle >= 0 Then
             If e.Clicks > 1 Then
                 Dim MenuAllow As New Welvotro.Libs.JS_MenuAllow()
                 With MenuAllow
-                    .MenuID = dgbGrid.GetRowCellValue(CType(e, RowClickEventArgs).RowHandle, "TransID")
-                    .EntryID = dgbGrid.GetRowCellValue(CType(e, RowClickEventArgs).RowHandle, "MOID")
+                    .MenuID = dgbGrid.GetRowCellValue(e.RowHandle, "TransID")
+                    .EntryID = dgbGrid.GetRowCellValue(e.RowHandle, "MOID")
                 End With
                 Call AP_Menu.MenuMdi(MenuAllow)
             End If
