@@ -120,7 +120,7 @@ Partial Public Class OM_frmOrder
 
         Select Case e.Column.Name
             Case "FItemID"
-                Dim SearchF As Libs.JS_SearchX = TryCast(CType(Me.dgbItemF.Columns(e.Column.Name), DevExpress.XtraGrid.Columns.GridColumn).ColumnEdit, Libs.JS_SearchX)
+                Dim SearchF As Libs.JS_SearchX = TryCast(Me.dgbItemF.Columns(e.Column.Name).ColumnEdit, Libs.JS_SearchX)
                 If SearchF Is Nothing Then Exit Sub
                 Dim KeyID As String = dgbItemF.GetRowCellValue(e.RowHandle, e.Column.Name)
                 Dim DataRow As Object = SearchF.GetRowByKeyValue(KeyID)
@@ -312,7 +312,7 @@ ErrorHandle:
 
         Select Case dgbItemF.FocusedColumn.Name
             Case "AbcID"
-                Dim fItem As Libs.JS_SearchX = TryCast(CType(Me.dgbItemF.Columns("AbcID"), DevExpress.XtraGrid.Columns.GridColumn).ColumnEdit, Libs.JS_SearchX)
+                Dim fItem As Libs.JS_SearchX = TryCast(Me.dgbItemF.Columns("AbcID").ColumnEdit, Libs.JS_SearchX)
                 ' Abc choices are limited to entries with a blank ItemID or the row's own product.
                 fItem.Filter = New InOperator("ItemID", New String() {"", dR.Item("FItemID")})
 
@@ -344,7 +344,7 @@ ErrorHandle:
         End With
 
         With New CL.CL_cmbStoreList
-            Dim cmb As JS_ComboX = TryCast(CType(Me.dgvItemS.Columns("StoreID"), DevExpress.XtraGrid.Columns.GridColumn).ColumnEdit, JS_ComboX)
+            Dim cmb As JS_ComboX = TryCast(Me.dgvItemS.Columns("StoreID").ColumnEdit, JS_ComboX)
             .IsAllow = False
             .ComboX = cmb
             ' The materials grid offers only stores whose iStore is 0, 1 or 7.
