@@ -50,7 +50,6 @@ Public Class OM_frmMoveM
             .GridView = dgvList
             .Layout()
         End With
-        'Start Sửa lại để bắt Order in policy.
         With dgvList
             ' Check-box row selection lets several documents be picked for printing.
             ' CustomButtonClick and ClickPrint read this selection.
@@ -59,7 +58,6 @@ Public Class OM_frmMoveM
             .OptionsSelection.MultiSelectMode = DevExpress.XtraGrid.Views.Grid.GridMultiSelectMode.CheckBoxRowSelect
 
         End With
-        'End Sửa lại để bắt Order in policy.
     End Sub
     Private Sub FindBarLoad()
         Dim _Find As New JS_Find
@@ -160,9 +158,7 @@ Public Class OM_frmMoveM
     Private Sub DataFind(ByVal where As String)
         List.ListLoad(where)
         dgcList.DataSource = List.ListBind
-        'Sửa lại để bắt Order in policy.
         JS_ActionBar1.DataSource = List.ListBind
-        'Sửa lại để bắt Order in policy.
     End Sub
     Private Sub SetActionBar()
         tabList.SelectedTabPage = pageDoc
@@ -513,7 +509,7 @@ L0:             CalcQty.IsCalculating = False
         If iStatus <= 1 Then Exit Sub
         List.ItemData.AcceptChanges()
         For Each _Rows As DataRow In List.ItemData.Rows
-            CalcQty.CalcQty(_Rows, "QtyUM1") '18/07/2016
+            CalcQty.CalcQty(_Rows, "QtyUM1")
         Next
         dgbItem.UpdateSummary()
     End Sub
@@ -539,7 +535,7 @@ L0:             CalcQty.IsCalculating = False
                     ' More than one checked row on the list page prints all of them. Otherwise
                     ' only the current document is printed.
                     If tabList.SelectedTabPage.Name.Equals(pageList.Name) AndAlso dgvList.CheckSelection.SelectedCount > 1 Then
-                        .SessionID = AP.Func.ListPrt(MenuAllow.MenuID, dgvList, .SessionID, "MRowID") '28/07/2017
+                        .SessionID = AP.Func.ListPrt(MenuAllow.MenuID, dgvList, .SessionID, "MRowID")
                     Else
                         .SessionID = ""
                     End If
@@ -553,7 +549,7 @@ L0:             CalcQty.IsCalculating = False
         dgvList.ActiveFilterEnabled = False
         iStatus = 2
         List.ListAdd()
-        DetailLoad(False) '05/05/2015
+        DetailLoad(False)
         SetActionBar()
     End Sub
     Private Sub JS_ActionBar1_ClickDelBef(Sender As Object, e As EventArgs) Handles JS_ActionBar1.ClickDelBef
@@ -589,7 +585,7 @@ L0:             CalcQty.IsCalculating = False
         List.ListEdit()
         iStatus = 3
         Dim _r As DataRow = List.ListPosition()
-        If Not List.Trans.IsApp Then  '#C/11/10/2018
+        If Not List.Trans.IsApp Then
             _r.Item("iApp") = 3
         End If
     End Sub
