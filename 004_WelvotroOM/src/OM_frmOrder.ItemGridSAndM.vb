@@ -310,7 +310,7 @@ JS_ERRORS:
             .ItemName1 = drData("ItemName1")
             .UMID1 = drData("UMID1")
             .UMID2 = drData("UMID2")
-            If .ShowDialog() = 0 Then Exit Sub
+            If .ShowDialog() = DialogResult.None Then Exit Sub
             Dim dr As DataRow = .SelectedRow()
             If (dr Is Nothing) Then Exit Sub
             drData.Item("LotID") = dr.Item("LotID")
