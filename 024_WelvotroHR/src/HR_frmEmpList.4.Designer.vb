@@ -1,4 +1,0 @@
-Partial Class HR_frmEmpList
-    Inherits Welvotro.Libs.JS_Form
-
-End Class
