@@ -368,8 +368,8 @@ Partial Public Class GA_frmEntry
 
         '-Combo Vat
         Dim cboV = TryCast(dgvVat.Columns("VatID").ColumnEdit, Welvotro.Libs.JS_ComboX)
-        Dim cZv As New CL_cmbVatList
-        With cZv
+        Dim cmbVat As New CL_cmbVatList
+        With cmbVat
             .ComboX = cboV
             ' The clause is built in pieces, and both branches close the parentheses opened here.
             ' With merged VAT it becomes " WHERE ((IsLocked=0) AND (IsAftVat=0) AND (VatPer=0))",
@@ -385,8 +385,8 @@ Partial Public Class GA_frmEntry
 
         '-Combo ACV
         Dim cboAC = TryCast(dgvVat.Columns("VatAcctID").ColumnEdit, Welvotro.Libs.JS_ComboX)
-        Dim cZA As New CL_cmbAccountList
-        With cZA
+        Dim cmbAccount As New CL_cmbAccountList
+        With cmbAccount
             .ComboX = cboAC
             ' Only unlocked leaf accounts with iAccount 4 can be chosen as the VAT account.
             .Where = " WHERE ((IsLocked=0) AND (IsParent=0) AND (iAccount=4))"
