@@ -133,8 +133,8 @@ Public Class HR_frmEmpContract
     End Sub
 
     Private Sub btnSigner_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSigner.Click
-        Dim sym As New JS_MenuAllow
-        With sym
+        Dim SignerAllow As New JS_MenuAllow
+        With SignerAllow
             .MenuID = "CLSN"
             .UserID = JS_LoginID
             .BranchID = JS_BranchID
@@ -142,7 +142,7 @@ Public Class HR_frmEmpContract
         End With
         Dim frm As New CL_frmSigner
         With frm
-            .MenuAllow = sym
+            .MenuAllow = SignerAllow
             .ShowDialog()
             ' The signer list is reloaded so signers added in the dialog can be picked.
             cmbSignID.ReLoad()
