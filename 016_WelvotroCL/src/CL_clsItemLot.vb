@@ -54,10 +54,10 @@ Public Class CL_clsItemLot
 
     Public Sub ListEdit()
         '重新加载当前记录
-        Dim ExH As DataRow = ListPosition()
+        Dim CurRow As DataRow = ListPosition()
         ' Single quotes are doubled so the ID stays one SQL string literal. For example, O'1
         ' becomes 'O''1'.
-        Dim _FindWhere As String = " WHERE (LotID='" & Replace(ExH("LotID").ToString(), "'", "''") & "')"
+        Dim _FindWhere As String = " WHERE (LotID='" & Replace(CurRow("LotID").ToString(), "'", "''") & "')"
         ListQuery(_FindWhere, True)
     End Sub
 
@@ -240,7 +240,7 @@ Public Class CL_clsItemLot
     Function ListExists() As Boolean
         ' 检查记录名是否已存在
         Dim H As DataRow = ListPosition()
-        Dim ExH As New DataTable
+        Dim dtExists As New DataTable
         With JS_SVR
             .SqlCmdType = CommandType.Text
             ' The current lot's own LotID is excluded, so re-saving an existing lot does not
@@ -250,9 +250,9 @@ Public Class CL_clsItemLot
             .SqlParaAdd("@LotID", H.Item("LotID"))
             .SqlParaAdd("@LotNo", H.Item("LotNo"))
             .SqlParaAdd("@ItemID", H.Item("ItemID"))
-            ExH = .ReturnDataTable()
+            dtExists = .ReturnDataTable()
         End With
-        If ExH.Rows.Count > 0 Then
+        If dtExists.Rows.Count > 0 Then
             Return True
         End If
         Return False
@@ -313,8 +313,8 @@ Public Class CL_clsCostList
 
     Public Sub ListEdit()
         '重新加载当前记录
-        Dim ExH As DataRow = ListPosition()
-        Dim _FindWhere As String = " WHERE (CostID='" & Replace(ExH("CostID").ToString(), "'", "''") & "')"
+        Dim CurRow As DataRow = ListPosition()
+        Dim _FindWhere As String = " WHERE (CostID='" & Replace(CurRow("CostID").ToString(), "'", "''") & "')"
         ListQuery(_FindWhere, True)
     End Sub
 
@@ -416,7 +416,7 @@ Public Class CL_clsCostList
         End If
         ' 检查记录名是否已存在
         Dim H As DataRow = ListPosition()
-        Dim ExH As New DataTable
+        Dim dtExists As New DataTable
         With JS_SVR
             .SqlCmdType = CommandType.Text
             ' Only CostID is checked, and the current row is not excluded. An ID that is
@@ -424,9 +424,9 @@ Public Class CL_clsCostList
             .SqlText = "SELECT CostID FROM CL_tblCostList WHERE (CostID=@CostID)"
             .SqlParaClear()
             .SqlParaAdd("@CostID", H.Item("CostID"))
-            ExH = .ReturnDataTable()
+            dtExists = .ReturnDataTable()
         End With
-        If ExH.Rows.Count > 0 Then
+        If dtExists.Rows.Count > 0 Then
             Return True
         Else
             Return False
