@@ -134,16 +134,16 @@ Public Class HR_clsMaternity
     ''' </summary>
     Public Sub ListRead()
         ListBind.EndEdit()
-        Dim b2 As Binding
-        For Each b2 In ListBind.CurrencyManager.Bindings
-            b2.ReadValue()
+        Dim bd As Binding
+        For Each bd In ListBind.CurrencyManager.Bindings
+            bd.ReadValue()
         Next
     End Sub
     Public Sub ListWrite()
         ListBind.EndEdit()
-        Dim b2 As Binding
-        For Each b2 In ListBind.CurrencyManager.Bindings
-            b2.WriteValue()
+        Dim bd As Binding
+        For Each bd In ListBind.CurrencyManager.Bindings
+            bd.WriteValue()
         Next
     End Sub
     Public Function ListCount() As Integer
