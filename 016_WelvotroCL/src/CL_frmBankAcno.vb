@@ -95,7 +95,7 @@ Public Class CL_frmBankAcno
 
     Private Sub JS_FindBar1_SelectedClick(ByVal Sender As Object, ByVal e As EventArgs) Handles JS_FindBar1.SelectedClick
         ' The selected account code is handed back through MenuAllow.EntryID.
-        MenuAllow.EntryID = CStr(txtBankAcNoID.Text)
+        MenuAllow.EntryID = txtBankAcNoID.Text
         DialogResult = DialogResult.OK
     End Sub
 

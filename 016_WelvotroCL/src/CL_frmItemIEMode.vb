@@ -200,7 +200,7 @@ Public Class CL_frmItemIEMode
     Private Sub JS_ActionBar1_ClickDel(ByVal Sender As Object, ByVal e As EventArgs) Handles JS_ActionBar1.ClickDel
         ' The entry whose code is ZZZ can never be deleted from this screen, so the click does
         ' nothing for it.
-        If txtIEModeID.Text.Equals(CStr("ZZZ")) Then Return
+        If txtIEModeID.Text.Equals("ZZZ") Then Return
         If List.ListDel() Then
             ' PositionOld is the row that was current before the click. AcceptChanges drops the
             ' removed row from the table's pending changes.

@@ -122,7 +122,7 @@ Public Class CL_frmItemSeries
         'Phai la form Modal hien thi
         'Nhay doi
         If Modal AndAlso e.Clicks > 1 Then
-            MenuAllow.EntryID = CStr(txtSeriesID.Text)
+            MenuAllow.EntryID = txtSeriesID.Text
             DialogResult = DialogResult.OK
         End If
     End Sub
@@ -153,7 +153,7 @@ Public Class CL_frmItemSeries
     End Sub
 
     Private Sub JS_FindBar1_SelectedClick(ByVal Sender As Object, ByVal e As System.EventArgs) Handles JS_FindBar1.SelectedClick
-        MenuAllow.EntryID = CStr(txtSeriesID.Text)
+        MenuAllow.EntryID = txtSeriesID.Text
         DialogResult = DialogResult.OK
     End Sub
 
@@ -173,7 +173,7 @@ Public Class CL_frmItemSeries
         With frmMa
             .CLID = MenuAllow.MenuID
             .CLName = Me.Text
-            .ID1 = CStr(txtSeriesID.Text)
+            .ID1 = txtSeriesID.Text
             .MaxLen = txtSeriesID.Properties.MaxLength
             If .ShowDialog = DialogResult.OK Then txtSeriesID.Text = CType(.ID2, Object)
         End With

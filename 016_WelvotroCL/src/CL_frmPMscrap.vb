@@ -112,7 +112,7 @@ Public Class CL_frmPMscrap
         End Select
     End Sub
     Private Sub JS_FindBar1_SelectedClick(ByVal Sender As Object, ByVal e As System.EventArgs) Handles JS_FindBar1.SelectedClick
-        MenuAllow.EntryID = CStr(txtScrapID.Text)
+        MenuAllow.EntryID = txtScrapID.Text
         DialogResult = Windows.Forms.DialogResult.OK
     End Sub
     Private Sub cmbStageID_EditValueChanged(sender As Object, e As EventArgs) Handles cmbStageID.EditValueChanged
@@ -214,7 +214,7 @@ Public Class CL_frmPMscrap
         With zFrm
             .CLID = MenuAllow.MenuID
             .CLName = Me.Text
-            .ID1 = CStr(txtScrapID.Text)
+            .ID1 = txtScrapID.Text
             ' The new code gets the same 20-character limit as the code box.
             .MaxLen = txtScrapID.Properties.MaxLength
             If .ShowDialog() = DialogResult.OK Then

@@ -134,7 +134,7 @@ Public Class CL_frmPaymentList
     End Sub
 
     Private Sub JS_FindBar1_SelectedClick(ByVal Sender As System.Object, ByVal e As System.EventArgs) Handles JS_FindBar1.SelectedClick
-        MenuAllow.EntryID = CType(txtPaymentID.Text, String)
+        MenuAllow.EntryID = txtPaymentID.Text
         DialogResult = System.Windows.Forms.DialogResult.OK
     End Sub
 #End Region

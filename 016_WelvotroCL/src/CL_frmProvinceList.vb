@@ -213,7 +213,7 @@ Public Class CL_frmProvinceList
     End Sub
     Private Sub JS_FindBar1_SelectedClick(Sender As Object, e As EventArgs) Handles JS_FindBar1.SelectedClick
         ' In pick mode the chosen code is passed back through MenuAllow.EntryID.
-        MenuAllow.EntryID = CStr(txtProvinceID.Text)
+        MenuAllow.EntryID = txtProvinceID.Text
         DialogResult = Windows.Forms.DialogResult.OK
     End Sub
 #End Region

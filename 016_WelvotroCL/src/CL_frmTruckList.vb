@@ -88,7 +88,7 @@ Public Class CL_frmTruckList
         ' A double-click in a modal form returns the row's code to the caller through
         ' MenuAllow.EntryID.
         If (Modal AndAlso e.Clicks > 1) Then
-            MenuAllow.EntryID = CStr(txtTruckID.Text)
+            MenuAllow.EntryID = txtTruckID.Text
             DialogResult = DialogResult.OK
         End If
     End Sub
@@ -106,7 +106,7 @@ Public Class CL_frmTruckList
         End Select
     End Sub
     Private Sub JS_FindBar1_SelectedClick(Sender As Object, e As EventArgs) Handles JS_FindBar1.SelectedClick
-        MenuAllow.EntryID = CStr(txtTruckID.Text)
+        MenuAllow.EntryID = txtTruckID.Text
         DialogResult = DialogResult.OK
     End Sub
 #End Region

@@ -100,7 +100,7 @@ Public Class HR_frmEmpFamily
 
         ' The same four codes are mapped to relationship text in txtRelativeID_TextChanged, so
         ' keep the two lists in step.
-        If Not {"01", "02", "03", "04"}.Contains(CStr(txtRelativeID.Text)) Then
+        If Not {"01", "02", "03", "04"}.Contains(txtRelativeID.Text) Then
             JS_Common.JS_ErrorPro.SetError(txtRelativeID, "Dữ liệu ô này phải 1 trong 4 mã: 01, 02, 03, 04")
             Return False
         End If

@@ -96,7 +96,7 @@ Public Class HT_frmItemGroup2
         If Not IsShowed Then Exit Sub
         ' Nothing loads before the form is shown. The three detail tables are keyed by the MRowID
         ' in txtMRowID.
-        List.MRowID = CType(txtMRowID.Text, String)
+        List.MRowID = txtMRowID.Text
         List.ItemLoad()
         List.EmpLoad()
         List.ShiftLoad()
@@ -471,7 +471,7 @@ Public Class HT_frmItemGroup2
 				Dim objTask As New AP_clsTasks With {
 					.IsRef = False,
 					.MenuID = MenuAllow.MenuID,
-					.MRowID = CType(txtMRowID.Text, String),
+					.MRowID = txtMRowID.Text,
 					.EntryID = slkDepartID.Text
 				}
 				Func.AP_ShowTaskPanel(objTask)
@@ -479,8 +479,8 @@ Public Class HT_frmItemGroup2
 				Dim PrtPara As New JS_ParaFR With {
 					.MenuID = MenuAllow.MenuID,
 					.OptionText = Text,
-					.BranchID = CType(cmbBranchID.Text, String),
-					.MRowID = CType(txtMRowID.Text, String),
+					.BranchID = cmbBranchID.Text,
+					.MRowID = txtMRowID.Text,
 					.SessionID = ""
 				}
 				Func.AP_ShowEntryPanel(PrtPara, tabList)
@@ -492,7 +492,7 @@ Public Class HT_frmItemGroup2
     Private Sub SetActionBar()
         '   Chi tiết chứng từ
         tabList.SelectedTabPage = pageDoc
-        List.MRowID = CType(txtMRowID.Text, String)
+        List.MRowID = txtMRowID.Text
 
 
 
@@ -504,7 +504,7 @@ Public Class HT_frmItemGroup2
             .Info.iSave = iStatus
             .Info.Trans.TransID = MenuAllow.MenuID
             .Info.MRowID = List.MRowID
-            .Info.BranchID = CType(cmbBranchID.Text, String)
+            .Info.BranchID = cmbBranchID.Text
             .Info.DocumentDate = CType(cldDate2.DateTime, Date)
             .ActionBarGet()
         End With
@@ -525,7 +525,7 @@ Public Class HT_frmItemGroup2
     Private Sub JS_ActionBar1_ClickDel(sender As Object, e As EventArgs) Handles JS_ActionBar1.ClickDel
         '  Xóa chứng từ
         If sender.Tag.Equals("Deny") Then Exit Sub
-        List.MRowID = CType(txtMRowID.Text, String)
+        List.MRowID = txtMRowID.Text
 
         If List.ListDel Then
             List.ListBind.RemoveAt(JS_ActionBar1.PositionOld)
@@ -560,7 +560,7 @@ Public Class HT_frmItemGroup2
         Dim sRowID As String = ""
         ' One selected row, or the detail tab, prints the current document. Otherwise sRowID stays
         ' empty and the selected list rows are passed through dgvList.
-        If dgvList.GetSelectedRows.Count <= 1 OrElse tabList.SelectedTabPage.Name.Equals(pageDoc.Name) Then sRowID = CType(txtMRowID.Text, String)
+        If dgvList.GetSelectedRows.Count <= 1 OrElse tabList.SelectedTabPage.Name.Equals(pageDoc.Name) Then sRowID = txtMRowID.Text
         List.SessionID = Func.ListPrt(MenuAllow.MenuID, dgvList, sRowID, "MRowID")
         List.MenuID = MenuAllow.MenuID
         List.ListPrint()
@@ -574,7 +574,7 @@ Public Class HT_frmItemGroup2
         If Not BefSave(0) Then Exit Sub
         With List
             .SessionID = JS_NewID()
-            .MRowID = CType(txtMRowID.Text, String)
+            .MRowID = txtMRowID.Text
 
             ' Items, employees and shifts are written before the header, all under one SessionID.
             ' The first failure stops the save and leaves the status in add or edit.
@@ -703,8 +703,8 @@ Public Class HT_frmItemGroup2
         Dim frmSelected As New HR_frmEmpMulti
         With frmSelected
             .MenuAllow = MenuAllow.Clone
-            .BranchID = CType(cmbBranchID.Text, String)
-            .DepartID = CType(slkDepartID.Text, String)
+            .BranchID = cmbBranchID.Text
+            .DepartID = slkDepartID.Text
 
             If .ShowDialog() = DialogResult.OK Then
                 For i As Integer = 0 To .Listed.Count - 1

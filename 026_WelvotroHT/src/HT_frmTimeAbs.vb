@@ -472,7 +472,7 @@ Public Class HT_frmTimeAbs
                 With _Var
                     .IsRef = False
                     .MenuID = MenuAllow.MenuID
-                    .MRowID = CStr(txtMRowID.Text)
+                    .MRowID = txtMRowID.Text
                     .EntryID = ""
                 End With
                 AP.Func.AP_ShowTaskPanel(_Var)
@@ -482,7 +482,7 @@ Public Class HT_frmTimeAbs
                     .MenuID = MenuAllow.MenuID
                     .OptionText = Text
                     .BranchID = cmbBranchID.Text
-                    .MRowID = CStr(txtMRowID.Text)
+                    .MRowID = txtMRowID.Text
                     '///
                     If tabList.SelectedTabPage.Name.Equals(pageList.Name) AndAlso dgvList.SelectedRowsCount > 1 Then
                         .SessionID = AP.Func.ListPrt(MenuAllow.MenuID, dgvList, .SessionID, "MRowID")
@@ -501,7 +501,7 @@ Public Class HT_frmTimeAbs
             .IsAllow = True
             .Info.iSave = iStatus
             .Info.Trans.TransID = MenuAllow.MenuID
-            .Info.MRowID = CStr(txtMRowID.Text)
+            .Info.MRowID = txtMRowID.Text
             .Info.BranchID = cmbBranchID.Text
             .Info.DocumentDate = cldDate1.DateTime
             .ActionBarGet()
@@ -570,7 +570,7 @@ Public Class HT_frmTimeAbs
                         With _Para
                             .MenuID = MenuAllow.MenuID
                             .BranchID = JS_Common.JS_BranchID
-                            .MRowID = CStr(txtMRowID.Text)
+                            .MRowID = txtMRowID.Text
                         End With
                         AP.Func.AP_ShowEntryMsg(_Para, tabList)
                     Case 2
@@ -692,7 +692,7 @@ Public Class HT_frmTimeAbs
         With _HR_frmEmp
             .MenuAllow = MenuAllow.Clone
             .BranchID = cmbBranchID.Text
-            .DepartID = CStr(slkDepartID.Text)
+            .DepartID = slkDepartID.Text
             If .ShowDialog = DialogResult.OK Then
                 ' Picked employees are appended as new rows next to any rows already in the grid.
                 For i As Integer = 0 To .Listed.Count - 1

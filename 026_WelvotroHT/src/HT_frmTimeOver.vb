@@ -384,7 +384,7 @@ Public Class HT_frmTimeOver
                 With Tasks
                     .IsRef = False
                     .MenuID = MenuAllow.MenuID
-                    .MRowID = CType(txtMRowID.Text, String)
+                    .MRowID = txtMRowID.Text
                     .EntryID = ""
                 End With
                 '---
@@ -396,7 +396,7 @@ Public Class HT_frmTimeOver
                     .MenuID = MenuAllow.MenuID
                     .OptionText = Me.Text
                     .BranchID = cmbBranchID.Text
-                    .MRowID = CType(txtMRowID.Text, String)
+                    .MRowID = txtMRowID.Text
                     '-----
                     If tabList.SelectedTabPage.Name.Equals(pageList.Name) AndAlso dgvList.SelectedRowsCount > 1 Then
                         .SessionID = ListPrt(MenuAllow.MenuID, dgvList, .SessionID, "MRowID")
@@ -417,7 +417,7 @@ Public Class HT_frmTimeOver
             '----
             .Info.iSave = iStatus
             .Info.Trans.TransID = MenuAllow.MenuID
-            .Info.MRowID = CType(txtMRowID.Text, String)
+            .Info.MRowID = txtMRowID.Text
             .Info.BranchID = cmbBranchID.Text
             ' The document date is the period start, or Today when the period has none.
             .Info.DocumentDate = cmbPeriodID.GetColumnValue("Date1", Today)
@@ -491,7 +491,7 @@ Public Class HT_frmTimeOver
                         With Msg
                             .MenuID = MenuAllow.MenuID
                             .BranchID = JS_BranchID
-                            .MRowID = CType(txtMRowID.Text, String)
+                            .MRowID = txtMRowID.Text
                         End With
                         AP_ShowEntryMsg(Msg, tabList)
                     Case 2

@@ -168,8 +168,8 @@ Public Class HT_frmViewCheck2
         With ParaFR
             .PeriodID = cmbPeriodID.Text
             .BranchID = cmbBranchID.Text
-            .DepartID = CStr(txtDepartID.Text)
-            .StaffID = CStr(txtEmpID.Text)
+            .DepartID = txtDepartID.Text
+            .StaffID = txtEmpID.Text
         End With
 
         ' If this fails, neither grid is rebound and both keep their previous results.
