@@ -9,7 +9,7 @@ Public Class CL_clsDistrictList
     ''' </summary>
     Public Sub ListLoad(_Where As String)
         With JS_SVR
-            .SqlCmdType = 4 'Stored Procedure
+            .SqlCmdType = CommandType.StoredProcedure
             .SqlText = "CL_spDistrictList_Find"
             .SqlParaClear()
             .SqlParaAdd("@Where", _Where)
@@ -55,7 +55,7 @@ Public Class CL_clsDistrictList
     Public Function ListDel() As Boolean
         Dim rwPosition As DataRow = ListPosition()
         With JS_SVR
-            .SqlCmdType = 4 'Stored Procedure
+            .SqlCmdType = CommandType.StoredProcedure
             .SqlText = "CL_spDistrictList_Del"
             .SqlParaClear()
             .SqlParaAdd("@DistrictID", rwPosition.Item("DistrictID"))
@@ -67,7 +67,7 @@ Public Class CL_clsDistrictList
     Public Function ListSave() As Boolean
         Dim rwPosition As DataRow = ListPosition()
         With JS_SVR
-            .SqlCmdType = 4 'Stored Procedure
+            .SqlCmdType = CommandType.StoredProcedure
             .SqlText = "CL_spDistrictList_Save"
             .SqlParaClear()
             .SqlParaAdd("@DistrictID", rwPosition.Item("DistrictID"))
@@ -82,7 +82,7 @@ Public Class CL_clsDistrictList
 
     Public Sub ListImp()
         With JS_SVR
-            .SqlCmdType = 4 'Stored Procedure
+            .SqlCmdType = CommandType.StoredProcedure
             .SqlText = "CL_spDistrictList_Imp"
             .SqlParaClear()
             .SqlParaAdd("@CreatorID", JS_LoginID)
@@ -102,7 +102,7 @@ Public Class CL_clsDistrictList
         Dim rwPosition As DataRow = ListPosition()
         Dim dtExists As New DataTable
         With JS_SVR
-            .SqlCmdType = 1 'Text
+            .SqlCmdType = CommandType.Text
             .SqlText = "SELECT DistrictID FROM CL_tblDistrictList WHERE (DistrictID=@DistrictID)"
             .SqlParaClear()
             .SqlParaAdd("@DistrictID", rwPosition.Item("DistrictID"))

@@ -10,7 +10,7 @@ Public Class CL_clsForgList
     ''' </summary>
     Public Sub ListLoad(_Where As String)
         With JS_SVR
-            .SqlCmdType = 4 'Stored Procedure
+            .SqlCmdType = CommandType.StoredProcedure
             .SqlText = "CL_spForgList_Find"
             .SqlParaClear()
             .SqlParaAdd("@Where", _Where)
@@ -58,7 +58,7 @@ Public Class CL_clsForgList
     Public Function ListDel() As Boolean
         Dim rwPosition As DataRow = ListPosition()
         With JS_SVR
-            .SqlCmdType = 4 'Stored Procedure
+            .SqlCmdType = CommandType.StoredProcedure
             .SqlText = "CL_spForgList_Del"
             .SqlParaClear()
             .SqlParaAdd("@ForgID", rwPosition.Item("ForgID"))
@@ -70,7 +70,7 @@ Public Class CL_clsForgList
     Public Function ListSave() As Boolean
         Dim rwPosition As DataRow = ListPosition()
         With JS_SVR
-            .SqlCmdType = 4 'Stored Procedure
+            .SqlCmdType = CommandType.StoredProcedure
             .SqlText = "CL_spForgList_Save"
             .SqlParaClear()
             .SqlParaAdd("@ForgID", rwPosition.Item("ForgID"))
@@ -89,7 +89,7 @@ Public Class CL_clsForgList
     ''' </summary>
     Public Sub ListImp()
         With JS_SVR
-            .SqlCmdType = 4 'Stored Procedure
+            .SqlCmdType = CommandType.StoredProcedure
             .SqlText = "CL_spForgList_Imp"
             .SqlParaClear()
             .SqlParaAdd("@CreatorID", JS_LoginID)
@@ -109,7 +109,7 @@ Public Class CL_clsForgList
         Dim rwPosition As DataRow = ListPosition()
         Dim dtExists As New DataTable
         With JS_SVR
-            .SqlCmdType = 1 'Text
+            .SqlCmdType = CommandType.Text
             .SqlText = "SELECT ForgID FROM CL_tblForgList WHERE (ForgID=@ForgID)"
             .SqlParaClear()
             .SqlParaAdd("@ForgID", rwPosition.Item("ForgID"))

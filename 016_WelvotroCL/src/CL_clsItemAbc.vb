@@ -11,7 +11,7 @@ Public Class CL_clsItemAbc
     ''' </summary>
     Private Sub ListQuery(_Where As String, IsTemp As Boolean)
         With JS_SVR
-            .SqlCmdType = 4 'Stored Procedure
+            .SqlCmdType = CommandType.StoredProcedure
             .SqlText = "CL_spItemAbc_Find"
             .SqlParaClear()
             .SqlParaAdd("@Where", _Where)
@@ -74,7 +74,7 @@ Public Class CL_clsItemAbc
     Public Function ListDel() As Boolean
         Dim rwPosition As DataRow = ListPosition()
         With JS_SVR
-            .SqlCmdType = 4 'Stored Procedure
+            .SqlCmdType = CommandType.StoredProcedure
             .SqlText = "CL_spItemAbc_Del"
             .SqlParaClear()
             .SqlParaAdd("@AbcID", rwPosition.Item("AbcID"))
@@ -86,7 +86,7 @@ Public Class CL_clsItemAbc
     Public Function ListSave() As Boolean
         Dim rwPosition As DataRow = ListPosition()
         With JS_SVR
-            .SqlCmdType = 4 'Stored Procedure
+            .SqlCmdType = CommandType.StoredProcedure
             .SqlText = "CL_spItemAbc_Save"
             .SqlParaClear()
             .SqlParaAdd("@AbcID", rwPosition.Item("AbcID"))
@@ -103,7 +103,7 @@ Public Class CL_clsItemAbc
 
     Public Sub ListImp()
         With JS_SVR
-            .SqlCmdType = 4 'Stored Procedure
+            .SqlCmdType = CommandType.StoredProcedure
             .SqlText = "CL_spItemAbc_Imp"
             .SqlParaClear()
             .SqlParaAdd("@CreatorID", JS_LoginID)
@@ -128,7 +128,7 @@ Public Class CL_clsItemAbc
         Dim rwPosition As DataRow = ListPosition()
 
         With JS_SVR
-            .SqlCmdType = 1 'Text
+            .SqlCmdType = CommandType.Text
             .SqlText = "SELECT AbcID FROM CL_tblItemAbc WHERE (AbcID=@AbcID)"
             .SqlParaClear()
             .SqlParaAdd("@AbcID", rwPosition.Item("AbcID"))

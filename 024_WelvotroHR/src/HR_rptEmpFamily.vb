@@ -136,7 +136,7 @@ Public Class HR_rptEmpFamily
 
         Try
             With JS_SVR
-                .SqlCmdType = 4
+                .SqlCmdType = CommandType.StoredProcedure
                 .SqlText = "HR_rptEmpFamily"
                 .SqlParaClear()
                 .SqlParaAdd("@SessionID", _FR.SessionID)
