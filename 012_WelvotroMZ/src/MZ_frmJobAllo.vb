@@ -163,8 +163,8 @@ Public Class MZ_frmJobAllo
             .Listed.MenuID = "MZJ"
             ' Quotes are doubled so PeriodID2 stays inside the SQL string literal.
             .Listed.Except = "((F.PeriodID='" & Replace(AP_PeriodDate1.PeriodID2, "'", "''") & "') AND (F.IsManu=1))"
-            ' A result of 1 is DialogResult.OK. On cancel nothing is added.
-            If .ShowDialog = 1 Then
+            ' On cancel nothing is added.
+            If .ShowDialog = DialogResult.OK Then
                 Dim tblSrc As DataTable = .Listed.DataSaved
                 For Each tblRow As DataRow In tblSrc.Rows
                     Dim rowNew As DataRow = List.ItemList.NewRow
@@ -191,7 +191,7 @@ Public Class MZ_frmJobAllo
         With frm
             .Excel = MenuAllow.MenuID & ".xlsx"
         End With
-        If frm.ShowDialog = 1 Then
+        If frm.ShowDialog = DialogResult.OK Then
             JS_Funs.JS_WaitFormShow()
             ' The item grid reloads only when the import reports success, but the wait form closes
             ' either way.
