@@ -100,15 +100,14 @@ Public Class CL_frmEthnicList
     Private Sub dgvList_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles dgvList.KeyDown
         If (e.KeyCode <> Keys.Enter Or Modal = False) Then Exit Sub
         MenuAllow.EntryID = txtEthnicID.Text
-        ' MsgBoxResult.Ok has the same value as DialogResult.OK, which closes the modal form.
-        DialogResult = MsgBoxResult.Ok
+        DialogResult = DialogResult.OK
     End Sub
 
     Private Sub dgvList_RowCellClick(ByVal sender As Object, ByVal e As DevExpress.XtraGrid.Views.Grid.RowCellClickEventArgs) Handles dgvList.RowCellClick
         ' A single click only moves the row. A double click in picker mode returns the code.
         If e.Clicks <= 1 Or Modal = False Then Exit Sub
         MenuAllow.EntryID = txtEthnicID.Text
-        DialogResult = MsgBoxResult.Ok
+        DialogResult = DialogResult.OK
     End Sub
 
     Private Sub JS_FindBar1_FindClick(ByVal Sender As Object, e As System.EventArgs) Handles JS_FindBar1.FindClick
@@ -117,7 +116,7 @@ Public Class CL_frmEthnicList
 
     Private Sub JS_FindBar1_SelectedClick(ByVal Sender As Object, ByVal e As System.EventArgs) Handles JS_FindBar1.SelectedClick
         MenuAllow.EntryID = txtEthnicID.Text
-        DialogResult = MsgBoxResult.Ok
+        DialogResult = DialogResult.OK
     End Sub
 
 #End Region
