@@ -311,7 +311,6 @@ Partial Public Class CL_frmItemList
                 ' standard text editor, Space is left to be typed as text.
                 If e.KeyCode = Keys.Space AndAlso btn.Properties.TextEditStyle = DevExpress.XtraEditors.Controls.TextEditStyles.Standard Then Exit Sub
                 Dim editArgs As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs = New DevExpress.XtraEditors.Controls.ButtonPressedEventArgs(btn.Properties.Buttons(0))
-                editArgs = New DevExpress.XtraEditors.Controls.ButtonPressedEventArgs(btn.Properties.Buttons(0))
                 dgvProp.ButtonClick(sender, editArgs)
         End Select
     End Sub
