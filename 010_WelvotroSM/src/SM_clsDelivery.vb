@@ -53,7 +53,7 @@ Public Class SM_clsDelivery
     Public Sub ListEdit()
         Dim dr As DataRow = ListPosition()
         ' Single quotes in MRowID are doubled so the value stays inside the SQL string literal.
-        ListQuery(CStr(" WHERE (G.MRowID='" & dr.Item("MRowID").ToString().Replace("'", "''") & "')"), True)
+        ListQuery(" WHERE (G.MRowID='" & dr.Item("MRowID").ToString().Replace("'", "''") & "')", True)
         ListRead()
     End Sub
 

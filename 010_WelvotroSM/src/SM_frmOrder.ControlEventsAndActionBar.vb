@@ -204,14 +204,14 @@ Partial Public Class SM_frmOrder
             With New AP_frmReID
                 .TransID = MenuAllow.MenuID
                 .TransName = Text
-                .MRowID = CStr(txtMRowID.Text)
+                .MRowID = txtMRowID.Text
                 .BranchID = cmbBranchID.Text
                 .ObjectID = slkObjectID.Text
                 .BankAcnoID = ""
                 .DataID = 1
                 .IsParent = chkIsParent.Checked
                 .EntryDate = cldOrderDate.DateTime
-                .EntryID1 = CStr(txtOrderID.Text)
+                .EntryID1 = txtOrderID.Text
                 .IsAuto = List.Trans.IsAuto
                 If .ShowDialog = Windows.Forms.DialogResult.OK Then
                     txtOrderID.Text = .EntryID2
@@ -241,7 +241,7 @@ Partial Public Class SM_frmOrder
         With frm
             .TransID = MenuAllow.MenuID
             .TransName = Text
-            .MRowID = CStr(txtMRowID.Text)
+            .MRowID = txtMRowID.Text
             .ObjectID1 = slkObjectID.Text
             .iObject = 1
             If .ShowDialog = Windows.Forms.DialogResult.OK Then
@@ -267,7 +267,7 @@ Partial Public Class SM_frmOrder
         With frm
             .TransID = MenuAllow.MenuID
             .TransName = Text
-            .MRowID = CStr(txtMRowID.Text)
+            .MRowID = txtMRowID.Text
             .ObjectID1 = slkDebtObjID.Text
             .iObject = 2
             If .ShowDialog = Windows.Forms.DialogResult.OK Then
@@ -300,8 +300,8 @@ Partial Public Class SM_frmOrder
         With New AP_frmContent
             .MenuAllow = MenuALW
             .Content.TransID = MenuAllow.MenuID
-            .Content.MRowID = CStr(txtMRowID.Text)
-            .Content.DocID = CStr(txtOrderID.Text)
+            .Content.MRowID = txtMRowID.Text
+            .Content.DocID = txtOrderID.Text
             .ShowDialog(Me)
         End With
     End Sub
@@ -366,8 +366,8 @@ Partial Public Class SM_frmOrder
                 Dim List As New AP_clsTasks
                 With List
                     .MenuID = MenuAllow.MenuID
-                    .MRowID = CStr(txtMRowID.Text)
-                    .EntryID = CStr(txtOrderID.Text)
+                    .MRowID = txtMRowID.Text
+                    .EntryID = txtOrderID.Text
                 End With
                 AP_ShowTaskPanel(List)
 
@@ -396,7 +396,7 @@ Partial Public Class SM_frmOrder
                     .MenuID = MenuAllow.MenuID
                     .OptionText = Me.Text
                     .BranchID = cmbBranchID.Text
-                    .MRowID = CStr(txtMRowID.Text)
+                    .MRowID = txtMRowID.Text
                     ' With more than one row checked on the list page, printing covers all of them
                     ' through one session; otherwise it covers the current document alone.
                     If tabList.SelectedTabPage.Name.Equals(pageList.Name) AndAlso dgvList.CheckSelection.SelectedCount > 1 Then
@@ -430,7 +430,7 @@ Partial Public Class SM_frmOrder
 
         ' The number is read before the row is removed, because the bound editors change
         ' afterwards.
-        Dim DocID As String = CStr(txtOrderID.Text)
+        Dim DocID As String = txtOrderID.Text
         If List.ListDel Then
             ' PositionOld is the row that was current before deleting.
             List.ListBind.RemoveAt(JS_ActionBar1.PositionOld)
@@ -467,7 +467,7 @@ Partial Public Class SM_frmOrder
     End Sub
 
     Private Sub JS_ActionBar1_ClickPrint(ByVal Sender As System.Object, ByVal e As System.EventArgs) Handles JS_ActionBar1.ClickPrint
-        List.SessionID = ListPrt(MenuAllow.MenuID, dgvList, CStr(txtMRowID.Text), "MRowID")
+        List.SessionID = ListPrt(MenuAllow.MenuID, dgvList, txtMRowID.Text, "MRowID")
         List.ListPrint(MenuAllow.Clone)
     End Sub
 
@@ -499,7 +499,7 @@ Partial Public Class SM_frmOrder
             ' balance stops the save.
             .SessionID = List.SessionID
             .TransID = MenuAllow.MenuID
-            .MRowID = CStr(txtMRowID.Text)
+            .MRowID = txtMRowID.Text
             If .IsOverBal3 Then Exit Sub
         End With
 
@@ -515,7 +515,7 @@ Partial Public Class SM_frmOrder
                         With objFR
                             .MenuID = MenuAllow.MenuID
                             .BranchID = JS_Common.JS_BranchID
-                            .MRowID = CStr(txtMRowID.Text)
+                            .MRowID = txtMRowID.Text
                         End With
                         AP_ShowEntryMsg(objFR, tabList)
                     Case 2

@@ -212,7 +212,7 @@ Public Class SM_frmPriceMatrix
             .IsAllow = True
             .Info.iSave = Me.iStatus
             .Info.Trans.TransID = Me.MenuAllow.MenuID
-            .Info.MRowID = CStr(Me.txtMRowID.Text)
+            .Info.MRowID = Me.txtMRowID.Text
             .Info.BranchID = Me.cmbBranchID.Text
             .Info.DocumentDate = Me.cldDate1.DateTime
             .ActionBarGet()
