@@ -20,24 +20,24 @@ Partial Public Class SM_frmOrder
     Private Sub Object_DataLoad()
         ' In VB each variable declared with As New gets its own instance, so the five lookups do
         ' not share a loader.
-        Dim cls1, cls2, cls3, cls4, cls5 As New CL_slkObjectList
+        Dim objectList, debtObjList, staffList, deliverList, receiverList As New CL_slkObjectList
         ' The ReceiverID column editor must be a JS_SearchX, because srcObject is used below to
         ' fill the lookup and to attach a handler.
         Dim srcObject As JS_SearchX = TryCast(Me.dgvCom.Columns("ReceiverID").ColumnEdit, JS_SearchX)
-        cls1.Search = Me.slkObjectID
+        objectList.Search = Me.slkObjectID
         ' Field(Of Boolean) throws on a DBNull flag, so IsCustomer, IsEmployee and IsDepartment
         ' must be filled in every JS_dtObject row.
-        cls1.DataSet(JS_dtObject.AsEnumerable.Where(Function(row) row.Field(Of Boolean)("IsCustomer")).Select(Function(row) row).JS_Linq2Table(JS_dtObject))
-        cls2.Search = Me.slkDebtObjID
-        cls2.DataSet(JS_dtObject.AsEnumerable.Where(Function(row) row.Field(Of Boolean)("IsCustomer")).Select(Function(row) row).JS_Linq2Table(JS_dtObject))
-        cls3.Search = Me.slkStaffID
-        cls3.DataSet(JS_dtObject.AsEnumerable.Where(Function(row) row.Field(Of Boolean)("IsEmployee")).Select(Function(row) row).JS_Linq2Table(JS_dtObject))
-        cls4.Search = Me.slkDeliverID
-        cls4.DataSet(JS_dtObject.AsEnumerable.Where(Function(row) row.Field(Of Boolean)("IsEmployee")).Select(Function(row) row).JS_Linq2Table(JS_dtObject))
+        objectList.DataSet(JS_dtObject.AsEnumerable.Where(Function(row) row.Field(Of Boolean)("IsCustomer")).Select(Function(row) row).JS_Linq2Table(JS_dtObject))
+        debtObjList.Search = Me.slkDebtObjID
+        debtObjList.DataSet(JS_dtObject.AsEnumerable.Where(Function(row) row.Field(Of Boolean)("IsCustomer")).Select(Function(row) row).JS_Linq2Table(JS_dtObject))
+        staffList.Search = Me.slkStaffID
+        staffList.DataSet(JS_dtObject.AsEnumerable.Where(Function(row) row.Field(Of Boolean)("IsEmployee")).Select(Function(row) row).JS_Linq2Table(JS_dtObject))
+        deliverList.Search = Me.slkDeliverID
+        deliverList.DataSet(JS_dtObject.AsEnumerable.Where(Function(row) row.Field(Of Boolean)("IsEmployee")).Select(Function(row) row).JS_Linq2Table(JS_dtObject))
         ' The grid receiver may be any object except a department, unlike the header lookups,
         ' which are limited to customers or employees.
-        cls5.SearchX = srcObject
-        cls5.DataSet(JS_dtObject.AsEnumerable.Where(Function(row) Not row.Field(Of Boolean)("IsDepartment")).Select(Function(row) row).JS_Linq2Table(JS_dtObject))
+        receiverList.SearchX = srcObject
+        receiverList.DataSet(JS_dtObject.AsEnumerable.Where(Function(row) Not row.Field(Of Boolean)("IsDepartment")).Select(Function(row) row).JS_Linq2Table(JS_dtObject))
 
         ' Each refresh calls this method again, which reloads all five lookups. Every call made
         ' while IsShowed is False adds one more handler per control.
@@ -51,49 +51,49 @@ Partial Public Class SM_frmOrder
     End Sub
 
     Private Sub Item_DataLoad()
-        Dim src1 As JS_SearchX = TryCast(Me.dgbItem.Columns("ItemID").ColumnEdit, JS_SearchX)
-        Dim cls1 As New CL_slkItemList
+        Dim cboItemID As JS_SearchX = TryCast(Me.dgbItem.Columns("ItemID").ColumnEdit, JS_SearchX)
+        Dim itemList As New CL_slkItemList
 
-        cls1.SearchX = src1
+        itemList.SearchX = cboItemID
         ' Copy() gives the lookup its own table, so changes made through it do not touch
         ' JS_dtItem.
-        cls1.DataSet(JS_dtItem.Copy())
+        itemList.DataSet(JS_dtItem.Copy())
 
         If Not IsShowed Then
-            AddHandler src1.AftRefresh, AddressOf Item_DataLoad
+            AddHandler cboItemID.AftRefresh, AddressOf Item_DataLoad
         End If
     End Sub
     Private Sub Color_DataLoad()
-        Dim src2 As JS_SearchX = TryCast(Me.dgbItem.Columns("ColorID").ColumnEdit, JS_SearchX)
-        Dim cls2 As New CL_slkItemColor
+        Dim cboColorID As JS_SearchX = TryCast(Me.dgbItem.Columns("ColorID").ColumnEdit, JS_SearchX)
+        Dim colorList As New CL_slkItemColor
 
-        cls2.SearchX = src2
-        cls2.DataSet(JS_dtColor.Copy())
+        colorList.SearchX = cboColorID
+        colorList.DataSet(JS_dtColor.Copy())
 
         If Not IsShowed Then
-            AddHandler src2.AftRefresh, AddressOf Color_DataLoad
+            AddHandler cboColorID.AftRefresh, AddressOf Color_DataLoad
         End If
     End Sub
     Private Sub Size_DataLoad()
-        Dim src3 As JS_SearchX = TryCast(Me.dgbItem.Columns("SizeID").ColumnEdit, JS_SearchX)
-        Dim cls3 As New CL_slkItemSize
+        Dim cboSizeID As JS_SearchX = TryCast(Me.dgbItem.Columns("SizeID").ColumnEdit, JS_SearchX)
+        Dim sizeList As New CL_slkItemSize
 
-        cls3.SearchX = src3
-        cls3.DataSet(JS_dtSize.Copy())
+        sizeList.SearchX = cboSizeID
+        sizeList.DataSet(JS_dtSize.Copy())
 
         If Not IsShowed Then
-            AddHandler src3.AftRefresh, AddressOf Size_DataLoad
+            AddHandler cboSizeID.AftRefresh, AddressOf Size_DataLoad
         End If
     End Sub
     Private Sub Abc_DataLoad()
-        Dim src4 As JS_SearchX = TryCast(Me.dgbItem.Columns("AbcID").ColumnEdit, JS_SearchX)
-        Dim cls4 As New CL_slkItemAbc
+        Dim cboAbcID As JS_SearchX = TryCast(Me.dgbItem.Columns("AbcID").ColumnEdit, JS_SearchX)
+        Dim abcList As New CL_slkItemAbc
 
-        cls4.SearchX = src4
-        cls4.DataSet(JS_dtAbc.Copy())
+        abcList.SearchX = cboAbcID
+        abcList.DataSet(JS_dtAbc.Copy())
 
         If Not IsShowed Then
-            AddHandler src4.AftRefresh, AddressOf Abc_DataLoad
+            AddHandler cboAbcID.AftRefresh, AddressOf Abc_DataLoad
         End If
     End Sub
 
