@@ -16,36 +16,36 @@ Partial Public Class SM_frmDelivery
 
         ' Field(Of Boolean) throws on DBNull, so IsCustomer, IsEmployee and IsDepartment must
         ' never be null in JS_dtObject.
-        Dim Data1 = From row As DataRow In JS_dtObject
+        Dim Customers = From row As DataRow In JS_dtObject
                     Where row.Field(Of Boolean)("IsCustomer")
                     Select row
-        Dim Data2 = From row As DataRow In JS_dtObject
+        Dim Employees = From row As DataRow In JS_dtObject
                     Where row.Field(Of Boolean)("IsEmployee")
                     Select row
         ' Receivers exclude only departments, so customers and employees both appear here.
-        Dim Data3 = From row As DataRow In JS_dtObject
+        Dim Receivers = From row As DataRow In JS_dtObject
                     Where Not row.Field(Of Boolean)("IsDepartment")
                     Select row
 
         With New CL_slkObjectList
             .Search = slkObjectID
-            .DataSet(Data1.JS_Linq2Table(JS_dtObject))
+            .DataSet(Customers.JS_Linq2Table(JS_dtObject))
         End With
         With New CL_slkObjectList
             .Search = slkDebtObjID
-            .DataSet(Data1.JS_Linq2Table(JS_dtObject))
+            .DataSet(Customers.JS_Linq2Table(JS_dtObject))
         End With
         With New CL_slkObjectList
             .Search = slkStaffID
-            .DataSet(Data2.JS_Linq2Table(JS_dtObject))
+            .DataSet(Employees.JS_Linq2Table(JS_dtObject))
         End With
         With New CL_slkObjectList
             .Search = slkDeliverID
-            .DataSet(Data2.JS_Linq2Table(JS_dtObject))
+            .DataSet(Employees.JS_Linq2Table(JS_dtObject))
         End With
         With New CL_slkObjectList
             .SearchX = cboReceiverID
-            .DataSet(Data3.JS_Linq2Table(JS_dtObject))
+            .DataSet(Receivers.JS_Linq2Table(JS_dtObject))
         End With
 
         ' Handlers are attached only while IsShowed is false. When a refresh calls this method
