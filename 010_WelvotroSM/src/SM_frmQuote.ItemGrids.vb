@@ -175,15 +175,15 @@ Partial Public Class SM_frmQuote
             Return False
         End If
         '
-        Dim db1 As Decimal = dgbItem.Columns("OrglAmtBefVat").SummaryItem.SummaryValue
-        Dim db2 As Decimal = dgbItem.Columns("BaseAmtBefVat").SummaryItem.SummaryValue
+        Dim OrglAmtBefVat As Decimal = dgbItem.Columns("OrglAmtBefVat").SummaryItem.SummaryValue
+        Dim BaseAmtBefVat As Decimal = dgbItem.Columns("BaseAmtBefVat").SummaryItem.SummaryValue
         ' For VND the original and base totals before VAT must match exactly. For any other
         ' currency, original times rate may differ from base by up to 1000. Example: 100 at rate
         ' 24,000 gives 2,400,000, so a base of 2,400,800 passes and 2,401,500 fails.
-        If cmbOrglID.Text.Equals("VND") AndAlso (db1 <> db2) Then
+        If cmbOrglID.Text.Equals("VND") AndAlso (OrglAmtBefVat <> BaseAmtBefVat) Then
             JS_Common.JS_ErrorPro.SetError(nudOrglRate, "Anh/chị cần kiểm tra, và nhấn tính lại tiền HT.")
             Return False
-        ElseIf cmbOrglID.Text.Equals("VND") = False AndAlso (Math.Abs(db1 * nudOrglRate.Value - db2) > 1000) Then
+        ElseIf cmbOrglID.Text.Equals("VND") = False AndAlso (Math.Abs(OrglAmtBefVat * nudOrglRate.Value - BaseAmtBefVat) > 1000) Then
             JS_Common.JS_ErrorPro.SetError(nudOrglRate, "Anh/chị cần kiểm tra, và nhấn tính lại tiền HT.")
             Return False
         End If

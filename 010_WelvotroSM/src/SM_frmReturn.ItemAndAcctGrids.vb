@@ -161,19 +161,19 @@ Partial Public Class SM_frmReturn
 
         List.ItemData.AcceptChanges()
 
-        Dim zfx As Decimal = CType(dgvItem.Columns("OrglAmtBefVat").SummaryItem.SummaryValue, Decimal)
-        Dim zfb As Decimal = CType(dgvItem.Columns("BaseAmtBefVat").SummaryItem.SummaryValue, Decimal)
+        Dim OrglAmtBefVat As Decimal = CType(dgvItem.Columns("OrglAmtBefVat").SummaryItem.SummaryValue, Decimal)
+        Dim BaseAmtBefVat As Decimal = CType(dgvItem.Columns("BaseAmtBefVat").SummaryItem.SummaryValue, Decimal)
 
         ' When the currency is VND, the original and base totals must be exactly equal, with no
         ' tolerance.
-        If cmbOrglID.Text.Equals("VND") AndAlso zfx <> zfb Then
+        If cmbOrglID.Text.Equals("VND") AndAlso OrglAmtBefVat <> BaseAmtBefVat Then
             JS_ErrorPro.SetError(nudOrglRate, "Anh/chị cần kiểm tra, và nhấn tính lại tiền HT.")
             Return False
         End If
 
         ' The original total times the rate may differ from the base total by at most 1000. For
         ' example, 100 × 23,000 = 2,300,000, so a base total from 2,299,000 to 2,301,000 passes.
-        If Math.Abs(zfx * nudOrglRate.Value - zfb) > 1000 Then
+        If Math.Abs(OrglAmtBefVat * nudOrglRate.Value - BaseAmtBefVat) > 1000 Then
             JS_ErrorPro.SetError(nudOrglRate, "Anh/chị cần kiểm tra, và nhấn tính lại tiền HT.")
             Return False
         End If
