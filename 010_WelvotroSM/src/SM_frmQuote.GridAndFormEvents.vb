@@ -296,14 +296,14 @@ ExitCancel:
         End With
 
         'BaseAmtBefVat: tổng cột tiền trước VAT
-        Dim amt1 As Decimal = dgbItem.Columns("BaseAmtBefVat").SummaryItem.SummaryValue
+        Dim decAmount As Decimal = dgbItem.Columns("BaseAmtBefVat").SummaryItem.SummaryValue
         'BaseAmt tính commission: tổng cột tiền chưa VAT
-        Dim amt2 As Decimal = dgvCom.Columns("BaseAmt").SummaryItem.SummaryValue
+        Dim decComAmt As Decimal = dgvCom.Columns("BaseAmt").SummaryItem.SummaryValue
 
         ' A commission base of 0 means commission has not been calculated yet, so the check is
         ' skipped. For example, an item total of 1,000,000 against a commission base of 900,000
         ' fails until commission is recalculated.
-        If amt2 <> 0 AndAlso amt1 <> amt2 Then
+        If decComAmt <> 0 AndAlso decAmount <> decComAmt Then
             JS_Msg.Msg1 = "Doanh số Báo giá đã thay đổi. Anh/Chị phải tính lại Chi phí bán hàng."
             JS_Msg.Msg2 = "The sales amount has changed. Please recalculate the commission."
             JS_ActionBar1.Msg = JS_Msg
