@@ -74,28 +74,28 @@ Partial Public Class IM_frmAlter
 
         'Single
         Dim SlkX = TryCast(dgvExp.Columns("ProjID").ColumnEdit, JS_SearchX)
-        Dim slk1 As New CL_slkProjList
-        With slk1
+        Dim ProjList As New CL_slkProjList
+        With ProjList
             .SearchX = SlkX
             ' Each lookup gets its own copy, so its filtering and sorting leave the shared table
             ' untouched.
             .DataSet(JS_Common.JS_dtProj.Copy)
         End With
         SlkX = TryCast(dgvExp.Columns("JobID").ColumnEdit, JS_SearchX)
-        Dim slk2 As New CL_slkJobList
-        With slk2
+        Dim JobList As New CL_slkJobList
+        With JobList
             .SearchX = SlkX
             .DataSet(JS_Common.JS_dtJob.Copy)
         End With
         SlkX = TryCast(dgvExp.Columns("CostID").ColumnEdit, JS_SearchX)
-        Dim slk3 As New CL_slkCostList
-        With slk3
+        Dim CostList As New CL_slkCostList
+        With CostList
             .SearchX = SlkX
             .DataSet(JS_Common.JS_dtCost.Copy)
         End With
         'StoreID
-        Dim slk4 As New CL_cmbStoreList
-        With slk4
+        Dim StoreList As New CL_cmbStoreList
+        With StoreList
             .IsAllow = True
             .ComboX = TryCast(dgvExp.Columns("StoreID").ColumnEdit, JS_ComboX)
             ' Stores whose iStore is 2, 3, 4 or 9 are excluded.
@@ -105,19 +105,19 @@ Partial Public Class IM_frmAlter
          Select row), JS_Common.JS_dtStore))
         End With
         'MachineID
-        Dim EM2 = TryCast(dgvExp.Columns("MachineID").ColumnEdit, JS_SearchX)
-        Dim EM3 As New EM_slkMachine
-        With EM3
-            .SearchX = EM2
+        Dim MachineEdit = TryCast(dgvExp.Columns("MachineID").ColumnEdit, JS_SearchX)
+        Dim MachineList As New EM_slkMachine
+        With MachineList
+            .SearchX = MachineEdit
             ' Only machines with IsLocked = 0 are loaded, and the same applies to spots.
             .Where = " WHERE (IsLocked=0)"
             .DataLoad()
         End With
         'SpotID
-        Dim EM9 = TryCast(dgvExp.Columns("SpotID").ColumnEdit, JS_ComboX)
-        Dim EM10 As New EM_cmbSpot
-        With EM10
-            .ComboX = EM9
+        Dim SpotEdit = TryCast(dgvExp.Columns("SpotID").ColumnEdit, JS_ComboX)
+        Dim SpotList As New EM_cmbSpot
+        With SpotList
+            .ComboX = SpotEdit
             .Where = " WHERE (IsLocked=0)"
             .DataLoad()
         End With
