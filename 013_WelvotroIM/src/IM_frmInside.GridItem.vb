@@ -44,8 +44,8 @@ Partial Public Class IM_frmInside
 
         End With
 
-        Dim cls01 As New CL.CL_cmbAccountList
-        With cls01
+        Dim IvmAcctList As New CL.CL_cmbAccountList
+        With IvmAcctList
             .ComboX = TryCast(dgvItem.Columns("IvmAcctID").ColumnEdit, JS_ComboX)
             .DataSet(JS_Data.JS_Linq2Table(JS_Common.JS_dtAcct.AsEnumerable() _
                                                                                         .Where(Function(row) {0, 5}.Contains(row.Field(Of Byte)("iAccount"))) _
@@ -53,8 +53,8 @@ Partial Public Class IM_frmInside
                                                                                     JS_Common.JS_dtAcct))
         End With
 
-        Dim cls02 As New CL.CL_cmbAccountList
-        With cls02
+        Dim OffAcctList As New CL.CL_cmbAccountList
+        With OffAcctList
             .ComboX = TryCast(dgvItem.Columns("OffAcctID").ColumnEdit, JS_ComboX)
             ' Offset accounts are limited to the listed iAccount codes, and any account number
             ' beginning with 622 is removed.
@@ -65,8 +65,8 @@ Partial Public Class IM_frmInside
                                                                                     JS_Common.JS_dtAcct))
         End With
 
-        Dim cls03 As New CL.CL_cmbStoreList
-        With cls03
+        Dim StoreList As New CL.CL_cmbStoreList
+        With StoreList
             .IsAllow = True
             .ComboX = TryCast(dgvItem.Columns("StoreID").ColumnEdit, JS_ComboX)
             ' Stores with iStore 4 or 9 are not offered on lines.
@@ -76,16 +76,16 @@ Partial Public Class IM_frmInside
                                                                                     JS_Common.JS_dtStore))
         End With
 
-        Dim cls05 As New CL.EM_slkMachine
-        With cls05
+        Dim MachineList As New CL.EM_slkMachine
+        With MachineList
             .SearchX = TryCast(dgvItem.Columns("MachineID").ColumnEdit, JS_SearchX)
             ' Only machines with IsLocked=0 are offered. Spots below use the same condition.
             .Where = " WHERE (IsLocked=0)"
             .DataLoad()
         End With
 
-        Dim cls06 As New CL.EM_cmbSpot
-        With cls06
+        Dim SpotList As New CL.EM_cmbSpot
+        With SpotList
             .ComboX = TryCast(dgvItem.Columns("SpotID").ColumnEdit, JS_ComboX)
             .Where = " WHERE (IsLocked=0)"
             .DataLoad()
