@@ -20,8 +20,8 @@ Public Class IM_frmInsideGII : Inherits Libs.JS_Form
     Private Sub Grid()
         dgcList.Dock = DockStyle.Fill
         'Master
-        Dim c1 As New Libs.JS_GridLayout
-        With c1
+        Dim ListLayout As New Libs.JS_GridLayout
+        With ListLayout
             .GridID = "IIE"
             .GridView = dgvList
             .Layout()
@@ -33,8 +33,8 @@ Public Class IM_frmInsideGII : Inherits Libs.JS_Form
         End With
         'Sub
         dgcItem.Dock = DockStyle.Fill
-        Dim c2 As New Libs.JS_BandLayout
-        With c2
+        Dim ItemLayout As New Libs.JS_BandLayout
+        With ItemLayout
             .GridID = "II2IE"
             .BandGrid = dgbItem
             .Layout()
@@ -55,14 +55,14 @@ Public Class IM_frmInsideGII : Inherits Libs.JS_Form
         End With
     End Sub
     Private Sub FindBarLoad()
-        Dim c1 As New Libs.JS_Find
-        Dim c2 As New Libs.JS_Find
-        With c1
+        Dim BranchFind As New Libs.JS_Find
+        Dim ObjectFind As New Libs.JS_Find
+        With BranchFind
             .DataField = "BranchID"
             .DataFunc = "Like"
             .DataValue = Libs.JS_Common.JS_BranchID
         End With
-        With c2
+        With ObjectFind
             .DataField = "ObjectID"
             .DataFunc = "Like"
             .DataValue = ObjectID
@@ -70,8 +70,8 @@ Public Class IM_frmInsideGII : Inherits Libs.JS_Form
 
         With JS_FindBar1
             .IsLockNoneFind = False
-            .FindDefaultAdd(c1)
-            .FindDefaultAdd(c2)
+            .FindDefaultAdd(BranchFind)
+            .FindDefaultAdd(ObjectFind)
             ' The opening parenthesis here is closed on the next line, so keep both lines
             ' together. The 'II' literal matches TransID1.
             .Except = "((G.iApp>=3) AND (G.iClosed=0)"
