@@ -164,22 +164,22 @@ Partial Public Class IM_frmMoveIN
             .DataLoad()
         End With
 
-        Dim Combo As AP_cmbSystemList = New AP_cmbSystemList
-        With Combo
+        Dim iDataList As AP_cmbSystemList = New AP_cmbSystemList
+        With iDataList
             .Combo = cmbiData
             .FilterID = "iData"
             .DataLoad()
         End With
 
-        Dim Combo2 As AP_cmbSystemList = New AP_cmbSystemList
-        With Combo2
+        Dim iAppList As AP_cmbSystemList = New AP_cmbSystemList
+        With iAppList
             .Combo = cmbiApp
             .FilterID = "iApp"
             .DataLoad()
         End With
 
-        Dim Combo3 As AP_cmbSystemList = New AP_cmbSystemList
-        With Combo3
+        Dim iClosedList As AP_cmbSystemList = New AP_cmbSystemList
+        With iClosedList
             .Combo = cmbiClosed
             .FilterID = "iClosed"
             .DataLoad()
