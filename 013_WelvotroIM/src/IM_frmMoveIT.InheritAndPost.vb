@@ -30,12 +30,12 @@ Partial Public Class IM_frmMoveIT
 
         JS_WaitFormShow()
         With List.ItemData
-            ' ID1 holds the last row index before loading (-1 if the table is empty), so the loop
+            ' LastRow holds the last row index before loading (-1 if the table is empty), so the loop
             ' below clears only the rows this load appends and leaves earlier rows untouched.
-            Dim ID1 As Integer = .Rows.Count - 1
+            Dim LastRow As Integer = .Rows.Count - 1
             List.Inherit_Get(_DataID)
             'Reset
-            For i = ID1 + 1 To .Rows.Count - 1
+            For i = LastRow + 1 To .Rows.Count - 1
                 Dim f As DataRow = .Rows(i)
                 f("StoreID2") = ""
                 f("LocalID2") = ""
@@ -52,10 +52,10 @@ Partial Public Class IM_frmMoveIT
     Private Sub IS_Load()
         JS_WaitFormShow()
         With List.ItemData
-            Dim ID1 As Integer = .Rows.Count - 1
+            Dim LastRow As Integer = .Rows.Count - 1
             List.ListInfo("", txtISID.Text)
             List.ItemRS_Get()
-            For i = ID1 + 1 To .Rows.Count - 1
+            For i = LastRow + 1 To .Rows.Count - 1
                 Dim f As DataRow = .Rows(i)
                 f("StoreID2") = ""
                 f("LocalID2") = ""
@@ -70,10 +70,10 @@ Partial Public Class IM_frmMoveIT
     Private Sub IR_Load()
         JS_WaitFormShow()
         With List.ItemData
-            Dim ID1 As Integer = .Rows.Count - 1
+            Dim LastRow As Integer = .Rows.Count - 1
             List.ListInfo("", txtIRID.Text)
             List.ItemRS_Get()
-            For i = ID1 + 1 To .Rows.Count - 1
+            For i = LastRow + 1 To .Rows.Count - 1
                 Dim f As DataRow = .Rows(i)
                 ' Rows loaded from a receipt clear the source store and location
                 ' (StoreID1/LocalID1), while issue and earlier-document loads clear the target
