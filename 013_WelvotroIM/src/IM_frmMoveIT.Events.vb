@@ -163,10 +163,9 @@ L1:
             Exit Sub
         End If
 
-        Dim id2 As String = dgvItem.FocusedColumn.Name
         ' The column editors are shared by all rows, so each time an editor opens its filter is
         ' reset to the focused row's store or item.
-        Select Case id2
+        Select Case dgvItem.FocusedColumn.Name
             Case "LocalID1"
                 Dim ls As JS_SearchX = TryCast(dgvItem.Columns("LocalID1").ColumnEdit, JS_SearchX)
                 ls.Filter = New DevExpress.Data.Filtering.InOperator("StoreID", New String() {CStr(drv("StoreID1"))})
