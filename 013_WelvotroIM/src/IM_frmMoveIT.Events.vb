@@ -36,12 +36,12 @@ Partial Public Class IM_frmMoveIT
     Private Sub dgvItem_CellValueChanged(sender As Object, e As DevExpress.XtraGrid.Views.Base.CellValueChangedEventArgs) Handles dgvItem.CellValueChanged
         If iStatus <= 1 Then Exit Sub
 
-        Dim drv As DataRow = CType(dgvItem.GetDataRow(e.RowHandle), DataRow)
+        Dim drv As DataRow = dgvItem.GetDataRow(e.RowHandle)
         If drv Is Nothing Then Exit Sub
 
         Select Case e.Column.Name
             Case "ItemID"
-                Dim sltl As JS_SearchX = TryCast(CType(dgvItem.Columns(e.Column.Name).ColumnEdit, JS_SearchX), JS_SearchX)
+                Dim sltl As JS_SearchX = CType(dgvItem.Columns(e.Column.Name).ColumnEdit, JS_SearchX)
                 If sltl Is Nothing Then GoTo L1
                 Dim itemid As String = CStr(JS_Funs.JS_IsNull(dgvItem.GetRowCellValue(e.RowHandle, e.Column.Name), ""))
                 Dim drvX = sltl.GetRowByKeyValue(itemid)
