@@ -335,7 +335,7 @@ Public Class IM_rpt42IStrial
         ' layout turns the highlight off.
         Select Case e.Column.Name
             Case "DevDate"
-                With CType(Me.dgbGrid, DevExpress.XtraGrid.Views.Base.ColumnView).GetDataRow(e.RowHandle)
+                With Me.dgbGrid.GetDataRow(e.RowHandle)
                     ' A ProgrRS of 99 or more counts as complete, so such rows are never
                     ' highlighted however late they are.
                     If .Item("ProgrRS") >= 99 Then Exit Sub                     'Hoàn thành
