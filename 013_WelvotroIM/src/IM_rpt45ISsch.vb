@@ -20,7 +20,7 @@ Public Class IM_rpt45ISsch
         With dgbGrid
             ' Columns are created from the data only when the saved band layout produced none.
             ' Otherwise the layout's columns are kept.
-            .OptionsBehavior.AutoPopulateColumns = CType(IIf(DirectCast(dgbGrid, DevExpress.XtraGrid.Views.BandedGrid.BandedGridView).Columns.Count <= 0, True, False), Boolean)
+            .OptionsBehavior.AutoPopulateColumns = CType(IIf(dgbGrid.Columns.Count <= 0, True, False), Boolean)
             .OptionsBehavior.ReadOnly = True
         End With
     End Sub
