@@ -72,7 +72,7 @@ Public Class IM_rptConfirm91
         With dgvView
             ' This must follow GridLayout. Columns are auto-created only when the saved layout
             ' supplied none, so a saved layout keeps its own columns.
-            CType(dgvView, Libs.JS_GridView).OptionsBehavior.AutoPopulateColumns = IIf(dgvView.Columns.Count <= 0, True, False)
+            dgvView.OptionsBehavior.AutoPopulateColumns = IIf(dgvView.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
     End Sub
