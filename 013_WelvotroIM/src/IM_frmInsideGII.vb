@@ -45,10 +45,10 @@ Public Class IM_frmInsideGII : Inherits Libs.JS_Form
             .Bands(0).Columns("ColumnSelection").ColVIndex = 0
         End With
         'Version
-        Dim ViewF3ID As Libs.JS_ComboX = TryCast(dgbItem.Columns("VerID").ColumnEdit, Libs.JS_ComboX)
+        Dim VerEdit As Libs.JS_ComboX = TryCast(dgbItem.Columns("VerID").ColumnEdit, Libs.JS_ComboX)
         Dim cmbPMVer As New CL.CL_cmbPMVer
         With cmbPMVer
-            .ComboX = ViewF3ID
+            .ComboX = VerEdit
             ' Only unlocked versions are offered in VerID.
             .Where = " WHERE (IsLocked=0)"
             .DataLoad()
