@@ -15,9 +15,9 @@ Public Class PM_frmCompareGPR
 
     Private Sub Grid()
         dgcList.Dock = DockStyle.Fill
-        Dim obj As New JS_GridLayout With {.GridID = "PR", .GridView = dgvList}
-        obj.Layout()
-        obj = Nothing
+        Dim gridLayout As New JS_GridLayout With {.GridID = "PR", .GridView = dgvList}
+        gridLayout.Layout()
+        gridLayout = Nothing
         With dgvList
             .OptionsSelection.MultiSelect = True
             .OptionsSelection.ShowCheckBoxSelectorInColumnHeader = DevExpress.Utils.DefaultBoolean.True
@@ -25,9 +25,9 @@ Public Class PM_frmCompareGPR
         End With
 
         dgcItem.Dock = DockStyle.Fill
-        Dim obj3 As New JS_BandLayout With {.GridID = "PR2PC", .BandGrid = dgbItem}
-        obj3.Layout()
-        obj3 = Nothing
+        Dim bandLayout As New JS_BandLayout With {.GridID = "PR2PC", .BandGrid = dgbItem}
+        bandLayout.Layout()
+        bandLayout = Nothing
         With dgbItem
             .IsCustomSelection = True
             ' Puts the checkbox column first; it exists only once IsCustomSelection is on.
@@ -80,33 +80,33 @@ Public Class PM_frmCompareGPR
     End Sub
 
     Private Function Listed() As Boolean
-        Dim obj As New CZ_clsSelectedList With {.SessionID = SessionID, .MenuID = "PR"}
+        Dim requestList As New CZ_clsSelectedList With {.SessionID = SessionID, .MenuID = "PR"}
         ' Clears earlier picks for this session and menu, so pressing the button again does not
         ' add duplicates.
-        obj.DataDel()
+        requestList.DataDel()
         Dim Row As DataRow
         For i As Integer = 0 To dgvList.GetSelectedRows().Count - 1
             ' GetSelectedRows gives view row handles; GetDataRow turns each one into its data row.
             Row = dgvList.GetDataRow(dgvList.GetSelectedRows()(i))
-            obj.MRowID = Row.Item("MRowID")
-            obj.DataAdd()
+            requestList.MRowID = Row.Item("MRowID")
+            requestList.DataAdd()
         Next
 
-        Return obj.DataSave()
+        Return requestList.DataSave()
     End Function
 
     Private Function ItemSaved() As Boolean
-        Dim obj As New CZ_clsItemList With {.SessionID = SessionID}
+        Dim itemList As New CZ_clsItemList With {.SessionID = SessionID}
         ' Clears the session's earlier item picks before the new set is added.
-        obj.DataDel()
+        itemList.DataDel()
         For Each dr As DataRow In dgbItem.CheckSelection.SelectedRows
-            With obj.DataAdd()
+            With itemList.DataAdd()
                 .Item("dRowID") = dr.Item("PRDRowID")
             End With
             ' After the loop this holds the PRID of the last checked line only.
             MenuAllow.EntryID = dr.Item("PRID")
         Next
-        Return obj.DataSave
+        Return itemList.DataSave
     End Function
 
     Private Function BefSave(ByVal iTab As Byte) As Boolean
