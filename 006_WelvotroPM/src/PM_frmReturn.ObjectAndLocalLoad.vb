@@ -15,25 +15,25 @@ Partial Public Class PM_frmReturn
 
         ' Field(Of Boolean) throws on DBNull, so IsVendor and IsEmployee must be non-null in every
         ' object row. A row flagged as both appears in the vendor and staff lists.
-        Dim __Obr = (From row In JS_dtObject Where row.Field(Of Boolean)("IsVendor") Select row)
-        Dim __Stf = (From row In JS_dtObject Where row.Field(Of Boolean)("IsEmployee") Select row)
+        Dim vendorRows = (From row In JS_dtObject Where row.Field(Of Boolean)("IsVendor") Select row)
+        Dim staffRows = (From row In JS_dtObject Where row.Field(Of Boolean)("IsEmployee") Select row)
 
         With mOb
             .Search = slkObjectID
             ' The query is deferred and runs again for each lookup, so each list is built from
             ' JS_dtObject as it stands at that call.
-            .DataSet(JS_Linq2Table(__Obr, JS_dtObject))
+            .DataSet(JS_Linq2Table(vendorRows, JS_dtObject))
         End With
 
         ' The debt-object lookup uses the same vendor filter as the object lookup.
         With mOb_Debt
             .Search = slkDebtObjID
-            .DataSet(JS_Linq2Table(__Obr, JS_dtObject))
+            .DataSet(JS_Linq2Table(vendorRows, JS_dtObject))
         End With
 
         With mOb_Staff
             .Search = slkStaffID
-            .DataSet(JS_Linq2Table(__Stf, JS_dtObject))
+            .DataSet(JS_Linq2Table(staffRows, JS_dtObject))
         End With
 
         ' Handlers are attached only on the first load, before the form is shown. Refresh calls
