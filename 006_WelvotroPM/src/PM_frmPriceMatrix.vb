@@ -90,25 +90,25 @@ Public Class PM_frmPriceMatrix
     End Sub
 
     Private Sub FindBarLoad()
-        Dim Dr1 As New Libs.JS_Find
-        Dim Dr2 As New Libs.JS_Find
+        Dim findValid As New Libs.JS_Find
+        Dim findNotClosed As New Libs.JS_Find
 
         ' The default search shows lists still valid today (Date2 >= today) and not closed
         ' (iClosed = 0).
-        With Dr1
+        With findValid
             .DataField = "Date2"
             .DataFunc = ">="
             .DataValue = Today()
         End With
-        With Dr2
+        With findNotClosed
             .DataField = "iClosed"
             .DataFunc = "="
             .DataValue = 0
         End With
         With JS_FindBar1
             .DockPanel = DockPanel1
-            .FindDefaultAdd(Dr1)
-            .FindDefaultAdd(Dr2)
+            .FindDefaultAdd(findValid)
+            .FindDefaultAdd(findNotClosed)
             .FindLoad(MenuAllow.MenuID)
             .Find()
         End With
