@@ -316,11 +316,11 @@ L0:     e.Cancel = True : Exit Sub
 ' The location picker is limited to the row's store, and the Abc picker to the row's item.
 L1:     Select Case dgvItem.FocusedColumn.Name
             Case "LocalID"
-                Dim JS_SearchX As Libs.JS_SearchX = TryCast(dgvItem.Columns("LocalID").ColumnEdit, Libs.JS_SearchX)
-                JS_SearchX.Filter = New InOperator("StoreID", {CStr(PRow.Item("StoreID"))})
+                Dim slkLocal As Libs.JS_SearchX = TryCast(dgvItem.Columns("LocalID").ColumnEdit, Libs.JS_SearchX)
+                slkLocal.Filter = New InOperator("StoreID", {CStr(PRow.Item("StoreID"))})
             Case "AbcID"
-                Dim JS_SearchX As Libs.JS_SearchX = TryCast(dgvItem.Columns("AbcID").ColumnEdit, Libs.JS_SearchX)
-                JS_SearchX.Filter = New InOperator("ItemID", {CStr(PRow.Item("ItemID"))})
+                Dim slkAbc As Libs.JS_SearchX = TryCast(dgvItem.Columns("AbcID").ColumnEdit, Libs.JS_SearchX)
+                slkAbc.Filter = New InOperator("ItemID", {CStr(PRow.Item("ItemID"))})
         End Select
     End Sub
     Private Sub dgcTax_DataSourceChanged(sender As Object, e As EventArgs) Handles dgcTax.DataSourceChanged
