@@ -25,7 +25,7 @@ Public Class DM_frmObjectLimit
             .Layout()
         End With
 
-        mCombo = TryCast(DirectCast(dgvList.Columns("PaymentID"), GridColumn).ColumnEdit, JS_ComboX)
+        mCombo = TryCast(dgvList.Columns("PaymentID").ColumnEdit, JS_ComboX)
         mCLCombo = New CL_cmbPaymentList
         With mCLCombo
             .ComboX = mCombo
