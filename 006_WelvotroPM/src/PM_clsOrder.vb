@@ -50,7 +50,7 @@ Public Class PM_clsOrder
 
     'Add, Edit, Copy, Delete 
     Public Sub ListEdit()
-        Dim dtr As DataRow = CType(ListPosition(), DataRow)
+        Dim dtr As DataRow = ListPosition()
         ' Single quotes in the id are doubled so the quoted literal inside the WHERE text
         ' stays well formed.
         Dim where As String = " WHERE (P.MRowID='" & Replace(dtr("MRowID").ToString(), "'", "''") & "')"
@@ -123,7 +123,7 @@ Public Class PM_clsOrder
         ' Each delete gets a new SessionID, which replaces the one used by item staging and
         ' printing.
         SessionID = JS_NewID()
-        Dim dtr As DataRow = CType(ListPosition(), DataRow)
+        Dim dtr As DataRow = ListPosition()
         With JS_SVR
             .SqlCmdType = CommandType.StoredProcedure
             .SqlText = "PM_spOrder_Del"
@@ -140,7 +140,7 @@ Public Class PM_clsOrder
     ''' </summary>
     Public Function ListSave() As Boolean
         Dim Result As Boolean = False, dat As DataTable = New DataTable
-        Dim dtr As DataRow = CType(ListPosition(), DataRow)
+        Dim dtr As DataRow = ListPosition()
         With JS_SVR
             .SqlCmdType = CommandType.StoredProcedure
             .SqlText = "PM_spOrder_Save"
@@ -175,7 +175,7 @@ Public Class PM_clsOrder
     Public Function ListExists() As Boolean
         ' Any iSave other than 2 reports False without touching the database.
         If iSave <> 2 Then Return False
-        Dim dtr As DataRow = CType(ListPosition(), DataRow)
+        Dim dtr As DataRow = ListPosition()
         Dim dat As DataTable = New DataTable
         With JS_SVR
             .SqlCmdType = CommandType.Text
@@ -197,7 +197,7 @@ Public Class PM_clsOrder
         Dim dtrP As DataRow = ListGet(_POID)
         ' ListGet returns Nothing when no order matches, and then no field is copied.
         If dtrP Is Nothing Then Exit Sub
-        Dim dtr As DataRow = CType(ListPosition(), DataRow)
+        Dim dtr As DataRow = ListPosition()
         With dtr
             .Item("ObjectID") = dtrP.Item("ObjectID") : .Item("DebtObjID") = dtrP.Item("DebtObjID")
             .Item("StaffID") = dtrP.Item("StaffID") : .Item("PaymentID") = dtrP.Item("PaymentID")
@@ -276,7 +276,7 @@ Public Class PM_clsOrder
     End Function
 
     Public Sub ListPrint(ByVal allow As Libs.JS_MenuAllow)
-        Dim dtr As DataRow = CType(ListPosition(), DataRow)
+        Dim dtr As DataRow = ListPosition()
         Dim frm As New PM_prtVoucherPO
         With frm
             .MenuAllow = allow
@@ -383,7 +383,7 @@ Public Class PM_clsOrder
     End Function
 
     Public Sub ItemPPM_Get()
-        Dim dtr As DataRow = CType(ListPosition(), DataRow)
+        Dim dtr As DataRow = ListPosition()
         With JS_SVR
             .SqlCmdType = CommandType.StoredProcedure : .SqlText = "PM_spOrderItem_PPM"
             .SqlParaClear()
@@ -411,7 +411,7 @@ Public Class PM_clsOrder
         End With
     End Sub
     Public Sub ItemPC_Get()
-        Dim dtr As DataRow = CType(ListPosition(), DataRow)
+        Dim dtr As DataRow = ListPosition()
         With JS_SVR
             .SqlCmdType = CommandType.StoredProcedure : .SqlText = "PM_spOrderItem_GPC"
             .SqlParaClear()
@@ -495,7 +495,7 @@ Public Class PM_clsOrder
     Public Function IsLimit() As Boolean
         ' Any returned row means at least one line is outside its quantity limits. The rows
         ' are shown in a grid and True is returned.
-        Dim dtr As DataRow = CType(ListPosition(), DataRow)
+        Dim dtr As DataRow = ListPosition()
         With JS_SVR
             .SqlCmdType = CommandType.StoredProcedure
             .SqlText = "PM_spOrderItem_Limit"
@@ -511,7 +511,7 @@ Public Class PM_clsOrder
         End With
     End Function
     Public Function ItemErrors() As Boolean
-        Dim dtr As DataRow = CType(ListPosition(), DataRow)
+        Dim dtr As DataRow = ListPosition()
         ' Each error row names a RowID, a column id and a message. Rows whose RowID is not in
         ' ItemData are skipped.
         Dim [datE] As DataTable = AP.Func.AP_DataErr(SessionID, Trans.TransID, dtr("BranchID"), dtr("OrderDate"), "", iSave)
