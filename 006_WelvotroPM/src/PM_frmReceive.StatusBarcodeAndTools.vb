@@ -311,7 +311,7 @@ Partial Public Class PM_frmReceive
 
 #Region "Bar"
     Private Sub tabEntry_CustomHeaderButtonClick(ByVal sender As Object, ByVal e As DevExpress.XtraTab.ViewInfo.CustomHeaderButtonEventArgs) Handles tabEntry.CustomHeaderButtonClick
-        Select Case CType(e.Button, DevExpress.XtraEditors.Controls.EditorButton).Tag
+        Select Case e.Button.Tag
             Case "Reload"
                 Dim frmItem1 As New CL_slkItemList
                 frmItem1.DataLoad()
@@ -319,7 +319,7 @@ Partial Public Class PM_frmReceive
                 Item_DataLoad()
 
             Case Else
-                SB_Form(CType(e.Button, DevExpress.XtraEditors.Controls.EditorButton).Tag)
+                SB_Form(e.Button.Tag)
         End Select
     End Sub
 
