@@ -177,8 +177,7 @@ Public Class DM_clsCredit
 
     Public Sub ListPrint()
         ' The report is chosen only by TransID. No row or filter is passed.
-        Dim rp As JS_ParaFR = New JS_ParaFR With {.ReportID = TransID}
-        Welvotro.FR.FR_MenuFR.ReportShow(rp)
+        Welvotro.FR.FR_MenuFR.ReportShow(New JS_ParaFR With {.ReportID = TransID})
     End Sub
 
 End Class
