@@ -281,9 +281,7 @@ Public Class DM_clsDebtList
     ''' - Người thực hiện chỉ cần gọi hàm thực hiện in mà không cần biết cách thực hiện
     ''' </summary>
     Public Sub ListPrint()
-        Dim objPara = New JS_ParaFR With {.ReportID = TransID}
-
-        ReportShow(objPara)
+        ReportShow(New JS_ParaFR With {.ReportID = TransID})
     End Sub
 #End Region
 
