@@ -97,9 +97,9 @@ Public Class FA_frmAdjust
     End Sub
 
     Private Sub ComboLoad()
-        Dim Obj1 As New CL.AD_cmbBranchList
+        Dim BranchList As New CL.AD_cmbBranchList
 
-        With Obj1
+        With BranchList
             .MenuID = MenuAllow.MenuID
             .Combo = cmbBranchID
             .IsAllow = True
@@ -108,31 +108,31 @@ Public Class FA_frmAdjust
             .DataLoad()
         End With
 
-        Dim Obj2 As New CL.CL_cmbObjectList
+        Dim ObjectList As New CL.CL_cmbObjectList
 
-        With Obj2
+        With ObjectList
             .Combo = cmbObjectID
             ' Only unlocked vendors can be picked as the voucher object.
             .Where = " WHERE (IsLocked=0) AND (IsVendor=1)"
             .DataLoad()
         End With
         
-        Dim Obj4 = New CL.AP_cmbSystemList
-        With Obj4
+        Dim iDataList = New CL.AP_cmbSystemList
+        With iDataList
             .Combo = cmbiData
             .FilterID = "iData"
             .DataLoad()
         End With
 
-        Dim Obj5 = New CL.AP_cmbSystemList
-        With Obj5
+        Dim iAppList = New CL.AP_cmbSystemList
+        With iAppList
             .Combo = cmbiApp
             .FilterID = "iApp"
             .DataLoad()
         End With
 
-        Dim Obj6 = New CL.AP_cmbSystemList
-        With Obj6
+        Dim iClosedList = New CL.AP_cmbSystemList
+        With iClosedList
             .Combo = cmbiClosed
             .FilterID = "iClosed"
             .DataLoad()
@@ -311,10 +311,10 @@ Public Class FA_frmAdjust
         End With
 
         'Tai San
-        Dim FA1 = TryCast(dgvDetail.Columns("OffFaAcctID").ColumnEdit, JS_ComboX)
-        Dim ListFA1 = New CL.CL_cmbAccountList
-        With ListFA1
-            .ComboX = FA1
+        Dim ComboOffFa = TryCast(dgvDetail.Columns("OffFaAcctID").ColumnEdit, JS_ComboX)
+        Dim List_OffFa = New CL.CL_cmbAccountList
+        With List_OffFa
+            .ComboX = ComboOffFa
             ' Offset accounts must be unlocked leaf accounts of type 7 or 9, outside the 21x
             ' range.
             .Where = " WHERE ((IsLocked=0) AND (IsParent=0) AND (iAccount IN (7,9)) AND (AccountID NOT LIKE '21%') AND (AccountID NOT LIKE '214%'))"
@@ -322,10 +322,10 @@ Public Class FA_frmAdjust
         End With
 
         'HM
-        Dim FA2 = TryCast(dgvDetail.Columns("OffDepAcctID").ColumnEdit, JS_ComboX)
-        Dim ListFA2 = New CL.CL_cmbAccountList
-        With ListFA2
-            .ComboX = FA2
+        Dim ComboOffDep = TryCast(dgvDetail.Columns("OffDepAcctID").ColumnEdit, JS_ComboX)
+        Dim List_OffDep = New CL.CL_cmbAccountList
+        With List_OffDep
+            .ComboX = ComboOffDep
             .Where = " WHERE ((IsLocked=0) AND (IsParent=0) AND (iAccount IN (7,9)) AND (AccountID NOT LIKE '21%') AND (AccountID NOT LIKE '214%'))"
             .DataLoad()
         End With
@@ -340,28 +340,28 @@ Public Class FA_frmAdjust
         End With
 
         'Project
-        Dim Cmbi = TryCast(dgvDetail.Columns("ProjID").ColumnEdit, JS_ComboX)
-        Dim List1 = New CL.CL_cmbProjectList
-        With List1
-            .ComboX = Cmbi
+        Dim ComboProj = TryCast(dgvDetail.Columns("ProjID").ColumnEdit, JS_ComboX)
+        Dim List_Proj = New CL.CL_cmbProjectList
+        With List_Proj
+            .ComboX = ComboProj
             .Where = " WHERE (IsLocked=0)"
             .DataLoad()
         End With
 
         'Job
-        Dim Cmbi1 = TryCast(dgvDetail.Columns("JobID").ColumnEdit, JS_ComboX)
-        Dim List2 = New CL.CL_cmbJobList
-        With List2
-            .ComboX = Cmbi1
+        Dim ComboJob = TryCast(dgvDetail.Columns("JobID").ColumnEdit, JS_ComboX)
+        Dim List_Job = New CL.CL_cmbJobList
+        With List_Job
+            .ComboX = ComboJob
             .Where = " WHERE (IsLocked=0)"
             .DataLoad()
         End With
 
         'Cost
-        Dim Cmbi2 = TryCast(dgvDetail.Columns("CostID").ColumnEdit, JS_ComboX)
-        Dim List3 = New CL.CL_cmbCostList
-        With List3
-            .ComboX = Cmbi2
+        Dim ComboCost = TryCast(dgvDetail.Columns("CostID").ColumnEdit, JS_ComboX)
+        Dim List_Cost = New CL.CL_cmbCostList
+        With List_Cost
+            .ComboX = ComboCost
             .Where = " WHERE (IsLocked=0)"
             .DataLoad()
         End With
