@@ -27,15 +27,15 @@ Public Class CB_frmEvaluate
         cmbiData.DataBindings.Add(New Binding("Text", List.ListBind, "iData", True))
     End Sub
     Private Sub ComboLoad()
-        Dim Obj1 = New AD_cmbBranchList() With {.MenuID = MenuAllow.MenuID, .Combo = cmbBranchID, .IsAllow = True, .iMRP = 1, .Where = " WHERE (IsLocked=0)"} : Obj1.DataLoad() : Obj1 = Nothing
-        Dim Obj2 = New CL_cmbForgList() With {.Combo = cmbOrglID, .Where = " WHERE (IsLocked=0)"} : Obj2.DataLoad() : Obj2 = Nothing
+        Dim BranchList = New AD_cmbBranchList() With {.MenuID = MenuAllow.MenuID, .Combo = cmbBranchID, .IsAllow = True, .iMRP = 1, .Where = " WHERE (IsLocked=0)"} : BranchList.DataLoad() : BranchList = Nothing
+        Dim OrglList = New CL_cmbForgList() With {.Combo = cmbOrglID, .Where = " WHERE (IsLocked=0)"} : OrglList.DataLoad() : OrglList = Nothing
         ' Only unlocked, non-VND accounts whose AccountID starts with 11 are offered, so the first
         ' three characters decide the voucher series.
-        Dim Obj3 = New CL_cmbCashList() With {.Combo = cmbCashAcctID, .TransID = MenuAllow.MenuID, .IsAllow = True, .Where = "(IsLocked=0) AND (OrglID<>'VND')"}
-        Obj3.Where = Obj3.Where & " AND (AccountID LIKE '11%')"
-        Obj3.DataGet() : Obj3 = Nothing
-        Dim Obj4 = New AP_cmbSystemList() With {.Combo = cmbiData, .FilterID = "iData"} : Obj4.DataLoad() : Obj4 = Nothing
-        Dim Obj5 = New CL_cmbPRTypeList() With {.Combo = cmbPRTypeID, .Where = " WHERE (IsLocked=0) AND (CFID='60')"} : Obj5.DataLoad() : Obj5 = Nothing
+        Dim CashList = New CL_cmbCashList() With {.Combo = cmbCashAcctID, .TransID = MenuAllow.MenuID, .IsAllow = True, .Where = "(IsLocked=0) AND (OrglID<>'VND')"}
+        CashList.Where = CashList.Where & " AND (AccountID LIKE '11%')"
+        CashList.DataGet() : CashList = Nothing
+        Dim iDataList = New AP_cmbSystemList() With {.Combo = cmbiData, .FilterID = "iData"} : iDataList.DataLoad() : iDataList = Nothing
+        Dim PRTypeList = New CL_cmbPRTypeList() With {.Combo = cmbPRTypeID, .Where = " WHERE (IsLocked=0) AND (CFID='60')"} : PRTypeList.DataLoad() : PRTypeList = Nothing
     End Sub
 #End Region
 #Region " JS_ ListView "
@@ -159,16 +159,16 @@ Public Class CB_frmEvaluate
     Private Sub GridDetail()
         Dim Obj = New JS_GridLayout() With {.GridID = MenuAllow.MenuID, .GridView = dgvDetail} : Obj.GridLayout() : Obj = Nothing
         With dgvDetail : .OptionsBehavior.AllowAddRows = DevExpress.Utils.DefaultBoolean.True : .OptionsBehavior.AllowDeleteRows = DevExpress.Utils.DefaultBoolean.True : .OptionsBehavior.EditingMode = Views.Grid.GridEditingMode.Inplace : .OptionsBehavior.EditorShowMode = DevExpress.Utils.EditorShowMode.Default : .OptionsSelection.MultiSelect = True : .OptionsSelection.MultiSelectMode = Views.Grid.GridMultiSelectMode.CellSelect : .OptionsCustomization.AllowSort = False : End With
-        Dim CbxProd As JS_ComboX = TryCast(dgvDetail.Columns("AccountID").ColumnEdit, JS_ComboX)
+        Dim CbxAccount As JS_ComboX = TryCast(dgvDetail.Columns("AccountID").ColumnEdit, JS_ComboX)
         ' Detail rows may use only non-parent, unlocked accounts with these four prefixes.
-        Dim Obj1 = New CL_cmbAccountList() With {.ComboX = CbxProd, .Where = " WHERE ((IsLocked=0) AND (IsParent=0) AND ((AccountID LIKE '11%') OR (AccountID LIKE '413%') OR (AccountID LIKE '635%') OR (AccountID LIKE '515%')))"}
-        Obj1.DataLoad() : Obj1 = Nothing
-        Dim CbxProd1 As JS_ComboX = TryCast(dgvDetail.Columns("ProjID").ColumnEdit, JS_ComboX)
-        Dim Obj2 = New CL_cmbProjectList() With {.ComboX = CbxProd1, .Where = " WHERE (IsLocked=0)"} : Obj2.DataLoad() : Obj2 = Nothing
-        Dim CbxProd2 As JS_ComboX = TryCast(dgvDetail.Columns("JobID").ColumnEdit, JS_ComboX)
-        Dim Obj3 = New CL_cmbJobList() With {.ComboX = CbxProd2, .Where = " WHERE (IsLocked=0)"} : Obj3.DataLoad() : Obj3 = Nothing
-        Dim CbxProd3 As JS_ComboX = TryCast(dgvDetail.Columns("CostID").ColumnEdit, JS_ComboX)
-        Dim Obj4 = New CL_cmbCostList() With {.ComboX = CbxProd3, .Where = " WHERE (IsLocked=0)"} : Obj4.DataLoad() : Obj4 = Nothing
+        Dim AccountList = New CL_cmbAccountList() With {.ComboX = CbxAccount, .Where = " WHERE ((IsLocked=0) AND (IsParent=0) AND ((AccountID LIKE '11%') OR (AccountID LIKE '413%') OR (AccountID LIKE '635%') OR (AccountID LIKE '515%')))"}
+        AccountList.DataLoad() : AccountList = Nothing
+        Dim CbxProj As JS_ComboX = TryCast(dgvDetail.Columns("ProjID").ColumnEdit, JS_ComboX)
+        Dim ProjectList = New CL_cmbProjectList() With {.ComboX = CbxProj, .Where = " WHERE (IsLocked=0)"} : ProjectList.DataLoad() : ProjectList = Nothing
+        Dim CbxJob As JS_ComboX = TryCast(dgvDetail.Columns("JobID").ColumnEdit, JS_ComboX)
+        Dim JobList = New CL_cmbJobList() With {.ComboX = CbxJob, .Where = " WHERE (IsLocked=0)"} : JobList.DataLoad() : JobList = Nothing
+        Dim CbxCost As JS_ComboX = TryCast(dgvDetail.Columns("CostID").ColumnEdit, JS_ComboX)
+        Dim CostList = New CL_cmbCostList() With {.ComboX = CbxCost, .Where = " WHERE (IsLocked=0)"} : CostList.DataLoad() : CostList = Nothing
     End Sub
     Private Function IsCheckDetail() As Boolean
         IsCheckDetail = True
