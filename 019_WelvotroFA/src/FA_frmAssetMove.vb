@@ -42,35 +42,35 @@ Public Class FA_frmAssetMove
         txtRemark2.DataBindings.Add(New Binding("Text", List.ListBind, "Remark2", True))
     End Sub
     Private Sub LoadCombo()
-        Dim CMB As New CL.CL_cmbAccountList
-        With CMB
+        Dim AccountList As New CL.CL_cmbAccountList
+        With AccountList
             .Combo = cmbExpAcctID
             .Where = " WHERE ((IsLocked=0) AND (iAccount=7) AND (IsParent=0))"
             .DataLoad()
         End With
-        Dim b As New CL.AD_cmbDepartList
-        With b
+        Dim DepartList As New CL.AD_cmbDepartList
+        With DepartList
             .Combo = cmbDepartID
             .IsAllow = False
             .DataLoad()
         End With
 
-        Dim d As New CL.CL_cmbProjectList
-        With d
+        Dim ProjectList As New CL.CL_cmbProjectList
+        With ProjectList
             .Combo = cmbProjID
             .Where = " WHERE (IsLocked=0)"
             .DataLoad()
         End With
 
-        Dim e As New CL.CL_cmbJobList
-        With e
+        Dim JobList As New CL.CL_cmbJobList
+        With JobList
             .Combo = cmbJobID
             .Where = " WHERE (IsLocked=0)"
             .DataLoad()
         End With
 
-        Dim C As New CL.CL_cmbCostList
-        With C
+        Dim CostList As New CL.CL_cmbCostList
+        With CostList
             .Combo = cmbCostID
             .Where = " WHERE (IsLocked=0)"
             .DataLoad()
