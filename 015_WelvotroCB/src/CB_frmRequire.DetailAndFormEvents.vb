@@ -29,10 +29,10 @@ Partial Public Class CB_frmRequire
             .OptionsCustomization.AllowSort = False
         End With
         '----- VatID -----
-        Dim _cmb1 = TryCast(dgvDetail.Columns("VatID").ColumnEdit, JS_ComboX)
-        Dim _c1 As New CL_cmbVatList
-        With _c1
-            .ComboX = _cmb1
+        Dim _cmbVat = TryCast(dgvDetail.Columns("VatID").ColumnEdit, JS_ComboX)
+        Dim _VatList As New CL_cmbVatList
+        With _VatList
+            .ComboX = _cmbVat
             .Where = " WHERE ((IsLocked=0) AND (IsAftVat=0)"
             ' With merged VAT, only codes with VatPer=0 are listed.
             If SetupAP.IsMergeVat Then : .Where &= " AND (VatPer=0)" : End If
@@ -42,54 +42,54 @@ Partial Public Class CB_frmRequire
             If MenuAllow.MenuID.Equals("DP") Then : .Where &= " AND (IsOutput=0))" : Else : .Where &= " AND (IsOutput=1))" : End If
             .DataLoad()
         End With
-        _c1 = Nothing
+        _VatList = Nothing
         '----- AccountID -----
-        Dim _cmb2 = TryCast(dgvDetail.Columns("AccountID").ColumnEdit, JS_ComboX)
-        Dim _c2 As New CL_cmbAccountList
-        With _c2
-            .ComboX = _cmb2
+        Dim _cmbAccount = TryCast(dgvDetail.Columns("AccountID").ColumnEdit, JS_ComboX)
+        Dim _AccountList As New CL_cmbAccountList
+        With _AccountList
+            .ComboX = _cmbAccount
             ' Only leaf accounts that are not locked are offered, and iAccount values 0 and 5 are
             ' excluded.
             .Where = " WHERE ((IsLocked=0) AND (IsParent=0) AND (iAccount NOT IN (0,5)))"
             .DataLoad()
         End With
-        _c2 = Nothing
+        _AccountList = Nothing
         '----- DebtObjID -----
-        Dim _cmb3 = TryCast(dgvDetail.Columns("DebtObjID").ColumnEdit, JS_ComboX)
-        Dim _c3 As New CL_cmbObjectList
-        With _c3
-            .ComboX = _cmb3
+        Dim _cmbDebtObj = TryCast(dgvDetail.Columns("DebtObjID").ColumnEdit, JS_ComboX)
+        Dim _ObjectList As New CL_cmbObjectList
+        With _ObjectList
+            .ComboX = _cmbDebtObj
             .Where = " WHERE (IsLocked=0)"
             .DataLoad()
         End With
-        _c3 = Nothing
+        _ObjectList = Nothing
         '----- ProjID -----
-        Dim _cmb4 = TryCast(dgvDetail.Columns("ProjID").ColumnEdit, JS_ComboX)
-        Dim _c4 As New CL_cmbProjectList
-        With _c4
-            .ComboX = _cmb4
+        Dim _cmbProj = TryCast(dgvDetail.Columns("ProjID").ColumnEdit, JS_ComboX)
+        Dim _ProjectList As New CL_cmbProjectList
+        With _ProjectList
+            .ComboX = _cmbProj
             .Where = " WHERE (IsLocked=0)"
             .DataLoad()
         End With
-        _c4 = Nothing
+        _ProjectList = Nothing
         '----- JobID -----
-        Dim _cmb5 = TryCast(dgvDetail.Columns("JobID").ColumnEdit, JS_ComboX)
-        Dim _c5 As New CL_cmbJobList
-        With _c5
-            .ComboX = _cmb5
+        Dim _cmbJob = TryCast(dgvDetail.Columns("JobID").ColumnEdit, JS_ComboX)
+        Dim _JobList As New CL_cmbJobList
+        With _JobList
+            .ComboX = _cmbJob
             .Where = " WHERE (IsLocked=0)"
             .DataLoad()
         End With
-        _c5 = Nothing
+        _JobList = Nothing
         '----- CostID -----
-        Dim _cmb6 = TryCast(dgvDetail.Columns("CostID").ColumnEdit, JS_ComboX)
-        Dim _c6 As New CL_cmbCostList
-        With _c6
-            .ComboX = _cmb6
+        Dim _cmbCost = TryCast(dgvDetail.Columns("CostID").ColumnEdit, JS_ComboX)
+        Dim _CostList As New CL_cmbCostList
+        With _CostList
+            .ComboX = _cmbCost
             .Where = " WHERE (IsLocked=0)"
             .DataLoad()
         End With
-        _c6 = Nothing
+        _CostList = Nothing
     End Sub
 
     Private Sub DetailLoad(_IsTemp As Boolean)
