@@ -20,11 +20,11 @@ Partial Public Class CB_frmRequire
         _o = Nothing
         With dgvDetail
             .DeliLocked = 1
-            CType(.OptionsBehavior, DevExpress.XtraGrid.Views.Base.ColumnViewOptionsBehavior).AllowAddRows = DevExpress.Utils.DefaultBoolean.False
-            CType(.OptionsBehavior, DevExpress.XtraGrid.Views.Base.ColumnViewOptionsBehavior).AllowDeleteRows = DevExpress.Utils.DefaultBoolean.False
+            .OptionsBehavior.AllowAddRows = DevExpress.Utils.DefaultBoolean.False
+            .OptionsBehavior.AllowDeleteRows = DevExpress.Utils.DefaultBoolean.False
             .OptionsBehavior.EditingMode = DevExpress.XtraGrid.Views.Grid.GridEditingMode.Inplace
-            CType(.OptionsBehavior, DevExpress.XtraGrid.Views.Base.ColumnViewOptionsBehavior).EditorShowMode = DevExpress.Utils.EditorShowMode.Default
-            CType(.OptionsSelection, DevExpress.XtraGrid.Views.Base.ColumnViewOptionsSelection).MultiSelect = True
+            .OptionsBehavior.EditorShowMode = DevExpress.Utils.EditorShowMode.Default
+            .OptionsSelection.MultiSelect = True
             .OptionsSelection.MultiSelectMode = DevExpress.XtraGrid.Views.Grid.GridMultiSelectMode.CellSelect
             .OptionsCustomization.AllowSort = False
         End With
@@ -241,11 +241,11 @@ Partial Public Class CB_frmRequire
         _o = Nothing
         With dgvVat
             .DeliLocked = 1
-            CType(.OptionsBehavior, DevExpress.XtraGrid.Views.Base.ColumnViewOptionsBehavior).AllowAddRows = DevExpress.Utils.DefaultBoolean.False
-            CType(.OptionsBehavior, DevExpress.XtraGrid.Views.Base.ColumnViewOptionsBehavior).AllowDeleteRows = DevExpress.Utils.DefaultBoolean.False
+            .OptionsBehavior.AllowAddRows = DevExpress.Utils.DefaultBoolean.False
+            .OptionsBehavior.AllowDeleteRows = DevExpress.Utils.DefaultBoolean.False
             .OptionsBehavior.EditingMode = DevExpress.XtraGrid.Views.Grid.GridEditingMode.Inplace
-            CType(.OptionsBehavior, DevExpress.XtraGrid.Views.Base.ColumnViewOptionsBehavior).EditorShowMode = DevExpress.Utils.EditorShowMode.Default
-            CType(.OptionsSelection, DevExpress.XtraGrid.Views.Base.ColumnViewOptionsSelection).MultiSelect = True
+            .OptionsBehavior.EditorShowMode = DevExpress.Utils.EditorShowMode.Default
+            .OptionsSelection.MultiSelect = True
             .OptionsSelection.MultiSelectMode = DevExpress.XtraGrid.Views.Grid.GridMultiSelectMode.CellSelect
             .OptionsCustomization.AllowSort = False
         End With
