@@ -36,8 +36,8 @@ Public Module Func
     ''' </summary>
     Public Function ListPrt(menuID As String, grView As JS_GridView, mRowID As String, Optional mCol As String = "MRowID") As String
         JS_WaitFormShow()
-        Dim obj As New CZ_clsSelectedList
-        With obj
+        Dim selectedList As New CZ_clsSelectedList
+        With selectedList
             .MenuID = menuID
             If grView.IsCustomSelection Then
                 ' A single selected row with a known key reuses that key as the session ID, so no
@@ -74,7 +74,7 @@ Public Module Func
                 End If
             End If
             If .DataSave() Then
-                Return obj.SessionID
+                Return selectedList.SessionID
             Else
                 Return ""
             End If
@@ -84,8 +84,8 @@ Public Module Func
     ''' Same rules as the JS_GridView overload, but no wait form is shown.
     ''' </summary>
     Public Function ListPrt(menuID As String, grBand As JS_GridBand, mRowID As String, Optional mCol As String = "MRowID") As String
-        Dim obj As New CZ_clsSelectedList
-        With obj
+        Dim selectedList As New CZ_clsSelectedList
+        With selectedList
             .MenuID = menuID
             If grBand.IsCustomSelection Then
                 If grBand.CheckSelection.SelectedCount <= 1 AndAlso Not mRowID.Equals("") Then
@@ -118,7 +118,7 @@ Public Module Func
                 End If
             End If
             If .DataSave() Then
-                Return obj.SessionID
+                Return selectedList.SessionID
             Else
                 Return ""
             End If
@@ -440,25 +440,25 @@ Public Module Func
     Public Function AP_GetFixedID(last As String) As String
         If last.Equals("") Then Return last
 
-        Dim x As String = ""
+        Dim digits As String = ""
         Dim key As String
         Dim lastLen As Integer = last.Length
         ' Walks backward from the last character and stops at the first non-digit or at the first
         ' character.
-        For barSelect As Integer = lastLen To 0 Step -1
-            key = last.Substring(barSelect - 1, 1)
+        For position As Integer = lastLen To 0 Step -1
+            key = last.Substring(position - 1, 1)
             If {"0", "1", "2", "3", "4", "5", "6", "7", "8", "9"}.Contains(key) Then
-                x = key & x
-                If barSelect = 1 Then Exit For
+                digits = key & digits
+                If position = 1 Then Exit For
             Else
                 Exit For
             End If
         Next
 
-        If x.Length > 0 Then
+        If digits.Length > 0 Then
             ' Keeps the prefix before the digits. If no trailing digits were found, the code is
             ' returned unchanged.
-            Return last.Substring(0, last.Length - x.Length)
+            Return last.Substring(0, last.Length - digits.Length)
         Else
             Return last
         End If
