@@ -24,14 +24,12 @@ Public Class SF_SalesOrder
    Public Property [to] As String = $"{Today.Year}-{Today.Month}-{Today.Day} 23:59:59"
 
    Private Function SalesOrderSet() As String
-      Dim obj As String
       Dim myJson = New SalesOrderInput With {
          .type = type,
          .from = from,
          .to = [to]}
 
-      obj = JsonConvert.SerializeObject(myJson)
-      Return obj
+      Return JsonConvert.SerializeObject(myJson)
    End Function
 
    ''' <summary>
