@@ -58,22 +58,22 @@ Public Class AP_PivotLayout
         ' here.
         ContextMenuStrip1.Tag = PivotID
         ContextMenuStrip1.Items.Clear()
-        Dim mnu0 = New ToolStripMenuItem, mnuCopy = New ToolStripMenuItem, mnuPrint = New ToolStripMenuItem
-        With mnu0
+        Dim mnuEdit = New ToolStripMenuItem, mnuXls = New ToolStripMenuItem, mnuPrint = New ToolStripMenuItem
+        With mnuEdit
             .Name = "mnuEdit" : .Text = "Biên tập Pivot Grid"
         End With
         With mnuPrint
             .Name = "mnuPrt" : .Text = "Xem/In"
         End With
-        With mnuCopy
+        With mnuXls
             .Name = "mnuXls" : .Text = "Xuất ra Excel"
         End With
-        AddHandler mnu0.Click, AddressOf Menu_Click
+        AddHandler mnuEdit.Click, AddressOf Menu_Click
         AddHandler mnuPrint.Click, AddressOf Menu_Click
-        AddHandler mnuCopy.Click, AddressOf Menu_Click
-        ContextMenuStrip1.Items.Add(mnu0)
+        AddHandler mnuXls.Click, AddressOf Menu_Click
+        ContextMenuStrip1.Items.Add(mnuEdit)
         ContextMenuStrip1.Items.Add(mnuPrint)
-        ContextMenuStrip1.Items.Add(mnuCopy)
+        ContextMenuStrip1.Items.Add(mnuXls)
 
         ContextMenuStrip1.Visible = JS_IsWelvotro
         PivotGrid.ContextMenuStrip = ContextMenuStrip1
