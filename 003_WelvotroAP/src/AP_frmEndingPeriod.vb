@@ -7,8 +7,8 @@ Public Class AP_frmEndingPeriod
     Public Property Date2 As Date
     Public Property iData As Byte
     Private Sub Me_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
-        Dim o As New CL.AD_cmbBranchList
-        With o
+        Dim BranchList As New CL.AD_cmbBranchList
+        With BranchList
             .MenuID = "GCE"
             .Combo = cmbBranchID
             .IsAllow = False
