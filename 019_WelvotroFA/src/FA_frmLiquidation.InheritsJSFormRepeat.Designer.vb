@@ -1,4 +1,0 @@
-Partial Class FA_frmLiquidation
-    Inherits Welvotro.Libs.JS_Form
-
-End Class
