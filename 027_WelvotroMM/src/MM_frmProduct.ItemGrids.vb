@@ -20,7 +20,7 @@ Partial Public Class MM_frmProduct
     Private Sub dgvItemF_ButtonEditClick() Handles dgvItemF.ButtonEditClick
 
         Dim drH As DataRow
-        drH = CType(dgvItemF.GetDataRow(dgvItemF.FocusedRowHandle), DataRow)
+        drH = dgvItemF.GetDataRow(dgvItemF.FocusedRowHandle)
         If drH Is Nothing Then Return
 
         ' The LotNo button opens the lot picker. Any other button column opens the remark editor
@@ -84,7 +84,7 @@ Partial Public Class MM_frmProduct
         ' set.
         If iStatus <= 1 Then Return
         Dim drH As DataRow
-        drH = CType(dgvItemF.GetDataRow(e.RowHandle), DataRow)
+        drH = dgvItemF.GetDataRow(e.RowHandle)
 
         Select Case e.Column.Name
             Case "QtyUM1", "QtyUM2", "QtyUM3"
@@ -111,7 +111,7 @@ EndSub:
     End Sub
 
     Private Sub dgvItemF_ShowingEditor(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles dgvItemF.ShowingEditor
-        Dim drH As DataRow = CType(dgvItemF.GetDataRow(dgvItemF.FocusedRowHandle), DataRow)
+        Dim drH As DataRow = dgvItemF.GetDataRow(dgvItemF.FocusedRowHandle)
         If drH Is Nothing Then Return
         ' Rows with iLocked at 1 or below are always editable. The lock rules below apply only
         ' above that.
@@ -310,7 +310,7 @@ EndSub:
     ''' </summary>
     Private Sub dgvItemS_ButtonEditClick() Handles dgvItemS.ButtonEditClick
         Dim drH As DataRow
-        drH = CType(dgvItemS.GetDataRow(dgvItemS.FocusedRowHandle), DataRow)
+        drH = dgvItemS.GetDataRow(dgvItemS.FocusedRowHandle)
         If drH Is Nothing Then Return
 
         ' Lot lookup in the S grid uses the F-prefixed item, colour and size columns, the same as
@@ -352,7 +352,7 @@ EndSub:
         Handles dgvItemS.CellValueChanged
         If iStatus <= 1 Then Return
         Dim drH As DataRow
-        drH = CType(dgvItemS.GetDataRow(e.RowHandle), DataRow)
+        drH = dgvItemS.GetDataRow(e.RowHandle)
 
         Select Case e.Column.Name
             Case "QtyUM1", "QtyUM2", "QtyUM3"
@@ -538,7 +538,7 @@ EndSub:
 
     Private Sub dgvItemM_ButtonEditClick() Handles dgvItemM.ButtonEditClick
         Dim drH As DataRow
-        drH = CType(dgvItemM.GetDataRow(dgvItemM.FocusedRowHandle), DataRow)
+        drH = dgvItemM.GetDataRow(dgvItemM.FocusedRowHandle)
         If drH Is Nothing Then Return
 
         ' Material rows carry their item, colour and size in M-prefixed columns instead of the

@@ -153,7 +153,7 @@ Partial Public Class MM_frmRequire
 #Region "Grid Item Handles"
     Private Sub dgvItem_CellValueChanged(sender As Object, e As CellValueChangedEventArgs) Handles dgvItem.CellValueChanged
         If iStatus <= 1 Then Exit Sub
-        Dim dr As DataRow = CType(dgvItem.GetDataRow(e.RowHandle), DataRow)
+        Dim dr As DataRow = dgvItem.GetDataRow(e.RowHandle)
         Select Case e.Column.Name
             ' Picking an item overwrites the row's name, stage, store, units, decimals and factor
             ' with that item's defaults, which replaces any store already entered.

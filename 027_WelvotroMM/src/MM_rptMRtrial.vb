@@ -358,7 +358,7 @@ Public Class MM_rptMRtrial
 
         Select Case e.Column.Name
             Case "DevDate"
-                aDrow = DirectCast(dgbGrid.GetDataRow(e.RowHandle), DataRow)
+                aDrow = dgbGrid.GetDataRow(e.RowHandle)
                 ' Rows with no remaining quantity in unit 1 are left uncolored.
                 If aDrow("QtyUM1RM") <= 0 Then Exit Sub
                 ' Colored only when DevDate is strictly before today. For example, yesterday gives
