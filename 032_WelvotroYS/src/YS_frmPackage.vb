@@ -343,7 +343,7 @@ Public Class YS_frmPackage
     Private Sub dgbItem_CellValueChanged(ByVal sender As Object, ByVal e As DevExpress.XtraGrid.Views.Base.CellValueChangedEventArgs) Handles dgbItem.CellValueChanged
         If iStatus <= 1 Then Exit Sub
 
-        Dim drCurrent As DataRow = CType(dgbItem.GetDataRow(e.RowHandle), DataRow)
+        Dim drCurrent As DataRow = dgbItem.GetDataRow(e.RowHandle)
         If drCurrent(e.Column.Name) Is DBNull.Value Then Exit Sub
 
         Select Case e.Column.Name
