@@ -442,7 +442,7 @@ Partial Public Class MM_frmNorm
             .Controls.Add(EntryBar)
             .Location = New Point(164, 0)
             .Name = "flpEntryBar"
-            .Options.AnchorType = CType(5, DevExpress.Utils.Win.PopupToolWindowAnchor)
+            .Options.AnchorType = DevExpress.Utils.Win.PopupToolWindowAnchor.Left
             .Options.AnimationType = DevExpress.Utils.Win.PopupToolWindowAnimation.Slide
             .Options.CloseOnHidingOwner = False
             .Options.CloseOnOuterClick = True
