@@ -146,7 +146,7 @@ Public Class YP_frmDeliveryRequire
 
         ' When equal, each trip number maps to exactly one truck.
         If q.Count > Q2.Count Then
-            Libs.JS_Funs.JS_MsgBox("Có mã chuyến được gán 2 mã xe.", MsgBoxStyle.Exclamation, CType(1, Libs.JS_MsgImage), CType(2, Libs.JS_MsgButton))
+            Libs.JS_Funs.JS_MsgBox("Có mã chuyến được gán 2 mã xe.", MsgBoxStyle.Exclamation, Libs.JS_MsgImage.Warning, Libs.JS_MsgButton.CancelOnly)
             Return True
         End If
 
