@@ -276,8 +276,7 @@ Public Class MM_clsMaterial
     ''' </summary>
     Public Function ListPosition() As DataRow
         If ListBind.Count <= 0 Then
-            Dim R As DataRow = ListData.NewRow()
-            Return R
+            Return ListData.NewRow()
 
         End If
         Dim myR As DataRow
