@@ -53,12 +53,12 @@ Public Class AP_ImportExcel
         JS_Common.JS_ErrorPro.Clear()
         JS_ActionBar1.SaveEnable = True
         If JS_Funs.JS_ErrorValidate(txtFile, "") Then Exit Sub 'ĐIỀU KIỆN BỎ TRỐNG VÀ BẮT LỖI
-        If Welvotro.SVR.Libs.JS_FileExists(CStr(txtFile.Text)) = False Then Exit Sub
+        If Welvotro.SVR.Libs.JS_FileExists(txtFile.Text) = False Then Exit Sub
         If chkExcelExcel.Checked Then ExcelKill()
         ' The visible page is the step state: the first click lists the workbook's sheets, the
         ' second imports the checked ones.
         If pageSource.PageVisible Then
-            ExcelImp.ExcelFile = CType(txtFile.Text, String)
+            ExcelImp.ExcelFile = txtFile.Text
             Dim TableDT As DataTable = ExcelImp.ListSheetGet
             ' A Nothing result keeps the source page, so the user can pick another file and retry.
             If TableDT Is Nothing Then Exit Sub

@@ -108,7 +108,7 @@ Public Class AD_frmBranchList
     End Sub
     Private Sub JS_FindBar1_SelectedClick(Sender As Object, e As EventArgs) Handles JS_FindBar1.SelectedClick
         ' Hand the current branch ID to the caller and close with OK when used as a picker.
-        MenuAllow.EntryID = CStr(txtBranchID.Text)
+        MenuAllow.EntryID = txtBranchID.Text
         DialogResult = System.Windows.Forms.DialogResult.OK
     End Sub
 
@@ -154,7 +154,7 @@ Public Class AD_frmBranchList
         With reid
             .CLID = MenuAllow.MenuID
             .CLName = Text
-            .ID1 = CStr(txtBranchID.Text)
+            .ID1 = txtBranchID.Text
             ' Pass the field's MaxLength (5) so the new ID fits txtBranchID.
             .MaxLen = txtBranchID.Properties.MaxLength
             If .ShowDialog = System.Windows.Forms.DialogResult.OK Then txtBranchID.Text = .ID2

@@ -88,7 +88,7 @@ Public Class EM_frmCategory
 
     Private Sub JS_FindBar1_SelectedClick(Sender As Object, e As EventArgs) Handles JS_FindBar1.SelectedClick
         ' The caller reads the chosen code from EntryID once the form closes with OK.
-        MenuAllow.EntryID = CStr(txtMacCateID.Text)
+        MenuAllow.EntryID = txtMacCateID.Text
         DialogResult = DialogResult.OK
     End Sub
 
@@ -97,7 +97,7 @@ Public Class EM_frmCategory
         With objID
             .CLID = MenuAllow.MenuID
             .CLName = Text
-            .ID1 = CStr(txtMacCateID.Text)
+            .ID1 = txtMacCateID.Text
             ' Passing the field's limit keeps the new code within 10 characters.
             .MaxLen = txtMacCateID.Properties.MaxLength
             If .ShowDialog = DialogResult.OK Then

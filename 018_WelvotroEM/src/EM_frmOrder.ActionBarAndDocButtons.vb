@@ -36,8 +36,8 @@ Partial Public Class EM_frmOrder
                 cmbiWork.Text = r.Item("iWork")
                 ' Operations and parts are reloaded from the template, and the grids are rebound
                 ' to the new tables.
-                List.Detail_EWL(CStr(txtWorkID.Text))
-                List.Item_EWL(CStr(txtWorkID.Text))
+                List.Detail_EWL(txtWorkID.Text)
+                List.Item_EWL(txtWorkID.Text)
                 dgcDetail.DataSource = List.DetailData
                 dgcItem.DataSource = List.ItemData
             End If
@@ -313,8 +313,8 @@ L0:
                         slkModelID.Text = R.Item("ModelID")
                         txtWorkID.Text = R.Item("WorkID")
                         List.ListWrite()
-                        List.Detail_EWL(CStr(txtWorkID.Text))
-                        List.Item_EWL(CStr(txtWorkID.Text))
+                        List.Detail_EWL(txtWorkID.Text)
+                        List.Item_EWL(txtWorkID.Text)
                         dgcDetail.DataSource = List.DetailData
                         dgcItem.DataSource = List.ItemData
                     End If

@@ -210,7 +210,7 @@ Partial Public Class EM_frmOrder
             .IsAllow = True
             .Info.iSave = iStatus
             .Info.Trans.TransID = MenuAllow.MenuID
-            .Info.MRowID = CStr(txtMRowID.Text)
+            .Info.MRowID = txtMRowID.Text
             .Info.BranchID = cmbBranchID.Text
             .Info.DocumentDate = cldOrderDate.DateTime
             .ActionBarGet()

@@ -190,7 +190,7 @@ Public Class SS_frmScalePackage
             .TransIV = "YPP"
 
             .SessionID = JS_Funs.JS_NewID
-            .MachineID = CStr(txtMachineID.Text)
+            .MachineID = txtMachineID.Text
             .MachineID2 = slkMachineID2.Text
             .Emp1RowID = slkEmp1ID.GetColumnValue("EmpRowID", "")
             .Emp2RowID = slkEmp2ID.GetColumnValue("EmpRowID", "")
@@ -198,7 +198,7 @@ Public Class SS_frmScalePackage
             .Emp4RowID = slkEmp4ID.GetColumnValue("EmpRowID", "")
             .WorkDate = cldWorkDate.DateTime
             .ShiftSub = CStr(optShift.EditValue)
-            .ItemID = CStr(txtItemID.Text)
+            .ItemID = txtItemID.Text
             .AbcID = slkAbcID.Text
             .Quantitative = nudQuantitative.Value
 
