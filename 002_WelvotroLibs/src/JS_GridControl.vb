@@ -143,7 +143,6 @@ Public Class JS_GridControl
             Dim dr As DataRow = view.GetDataRow(hi.RowHandle)
             If dr.HasErrors Then Exit Sub
             If dr.IsNull(CellHintCol1) OrElse dr(CellHintCol1).Equals("") Then Exit Sub
-            Dim o2 As Object = hi.HitTest.ToString & hi.RowHandle.ToString
 
             t = New DevExpress.Utils.ToolTipControlInfo(0, dr.Item(CellHintCol1))
             With t
