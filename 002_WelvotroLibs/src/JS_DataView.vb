@@ -17,15 +17,15 @@ Namespace Global.Welvotro
             Dim wheres = TryCast(source.GetType().GetField("_listOfPredicates", Hidden)?.GetValue(source), List(Of Func(Of T, Boolean)))
             Dim sorts = source.GetType().GetField("_sortExpression", Hidden)?.GetValue(source)
             Dim filter = GetType(DataView).GetProperty("RowPredicate", Hidden)
-            Dim source1 = TryCast(field?.GetValue(source), DataTable)
-            If source1 IsNot Nothing AndAlso wheres IsNot Nothing AndAlso filter IsNot Nothing AndAlso
+            Dim sourceTable = TryCast(field?.GetValue(source), DataTable)
+            If sourceTable IsNot Nothing AndAlso wheres IsNot Nothing AndAlso filter IsNot Nothing AndAlso
                CInt(If(sorts?.GetType().GetProperty("Count")?.GetValue(sorts), 0)) = 0 Then
-                Dim view As New DataView(source1)
+                Dim view As New DataView(sourceTable)
                 filter.SetValue(view, New Predicate(Of DataRow)(Function(r) wheres.All(Function(w) w(CType(r, T)))))
                 Return view
             End If
             Dim rows = source.ToList()
-            Dim table = If(source1, If(rows.Count > 0, rows(0).Table, New DataTable))
+            Dim table = If(sourceTable, If(rows.Count > 0, rows(0).Table, New DataTable))
             Dim copy = table.Clone()
             For Each row In rows
                 copy.ImportRow(row)

@@ -28,8 +28,8 @@ Public Class AD_ucHRM3
     Private Sub Grid(Optional _IsDayCol As Boolean = False)
         dgcList.Dock = DockStyle.Fill
 
-        Dim obj As New JS_GridLayout
-        With obj
+        Dim gridLayout As New JS_GridLayout
+        With gridLayout
             .GridID = "DBA3"
             .GridView = dgvList
             ' Passing True skips Layout, so a re-run only calls DateColAdd for the new range.
@@ -39,7 +39,7 @@ Public Class AD_ucHRM3
         ' The date columns start one day before the start date, so a start of 1 March adds a first
         ' column for the last day of February. CustomDrawCell checks against this value.
         ExpDate = DateAdd(DateInterval.Day, -1, cldDate1.DateTime)
-        obj.DateColAdd(ExpDate, cldDate2.DateTime, False, DevExpress.Data.UnboundColumnType.String, 0, "Q", -1, -1, True)
+        gridLayout.DateColAdd(ExpDate, cldDate2.DateTime, False, DevExpress.Data.UnboundColumnType.String, 0, "Q", -1, -1, True)
     End Sub
 
     Public Sub ShowOption()

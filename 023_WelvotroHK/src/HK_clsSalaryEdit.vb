@@ -33,12 +33,12 @@ Public Class HK_clsSalaryEdit
         End With
     End Function
     Public Function ListSave() As Boolean
-        Dim int1 As Integer
+        Dim i As Integer
         ' Commits pending cell edits so TableSave sees the current values. Deleted rows are
         ' skipped.
-        For int1 = 0 To ListData.Rows.Count - 1
-            If ListData.Rows(int1).RowState = DataRowState.Deleted Then Continue For
-            ListData.Rows(int1).EndEdit()
+        For i = 0 To ListData.Rows.Count - 1
+            If ListData.Rows(i).RowState = DataRowState.Deleted Then Continue For
+            ListData.Rows(i).EndEdit()
         Next
         With JS_SVR
             .SqlCmdType = CommandType.StoredProcedure
