@@ -116,8 +116,7 @@ Public Class JS_DigitalSign
     Private Function UnicodeFont() As iTextSharp.text.Font
         ' The stamp text can only show characters that Cp1250 encodes.
         Dim bf As iTextSharp.text.pdf.BaseFont = iTextSharp.text.pdf.BaseFont.CreateFont("Courier", "Cp1250", True)
-        Dim font As iTextSharp.text.Font = New iTextSharp.text.Font(bf, 6, iTextSharp.text.Font.NORMAL)
-        Return font
+        Return New iTextSharp.text.Font(bf, 6, iTextSharp.text.Font.NORMAL)
     End Function
     Private Function SignWithThisCert(ByVal cert As X509Certificate2) As Boolean
         Dim bRet As Boolean = False

@@ -245,7 +245,6 @@ Public Class AD_clsDataList
         Dim databak As String = Replace(DataName, "@", "_")
         ' '@' in the database name becomes '_' and the time uses a 12-hour clock with AM/PM. For
         ' example, DataName "ABC@01" at 2:05 PM gives FolderPath\ABC_01_<yyyyMMdd>0205PM.Bak.
-        Dim result As String = FolderPath & "\" & databak & "_" & Format(Now, "yyyyMMdd") & Format(Now, "hhmmtt") & ".Bak"
-        Return result
+        Return FolderPath & "\" & databak & "_" & Format(Now, "yyyyMMdd") & Format(Now, "hhmmtt") & ".Bak"
     End Function
 End Class

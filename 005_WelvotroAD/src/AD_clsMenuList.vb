@@ -52,8 +52,7 @@ Public Class AD_clsMenuList
         .Where(Function(e) e.ParentPart.ModulePart.MenuPart.MenuID.Equals(e.ParentPart.ParentID) AndAlso e.ParentPart.ModulePart.ModuleID.Equals(ModuleID)) _
         .OrderBy(Function(e) e.iRow).ThenBy(Function(e) e.ParentPart.ModulePart.MenuPart.MenuID) _
         .Select(Function(e) e.ParentPart.ModulePart.MenuPart.row)
-        Dim dt = JS_Data.JS_Linq2Table(query, ListData)
-        Return dt
+        Return JS_Data.JS_Linq2Table(query, ListData)
     End Function
 
     Public Function MenuChild() As DataTable
@@ -68,8 +67,7 @@ Public Class AD_clsMenuList
         .Where(Function(e) Not e.UrlPart.ParentPart.ModulePart.MenuPart.MenuID.Equals(e.UrlPart.ParentPart.ParentID) AndAlso e.UrlPart.ParentPart.ModulePart.ModuleID.Equals(ModuleID) AndAlso e.UrlPart.ParentPart.ParentID.Equals(ParentID)) _
         .OrderBy(Function(e) e.iRow).ThenBy(Function(e) e.UrlPart.ParentPart.ModulePart.MenuPart.MenuID) _
         .Select(Function(e) e.UrlPart.ParentPart.ModulePart.MenuPart.row)
-        Dim dt = JS_Data.JS_Linq2Table(query, ListData)
-        Return dt
+        Return JS_Data.JS_Linq2Table(query, ListData)
     End Function
     Public Function ModuleLoad() As DataTable
         Dim dt As New DataTable
