@@ -139,7 +139,7 @@ Public Class CS_frmTransferAT
             Exit Sub
         End If
 
-        Dim r As DataRow = dgvList.GetDataRow(CInt(e.Cell.RowHandle))
+        Dim r As DataRow = dgvList.GetDataRow(e.Cell.RowHandle)
         ' CBool fails on DBNull, so the loaded data must give IsError a value on every row.
         If CBool(r("IsError")) Then
             e.Cell.Appearance.BackColor = Color.Tomato

@@ -43,11 +43,11 @@ Public Class SS_frmScaleWeave
         End If
 
         'Qty UMID
-        nudQtyUM1.Enabled = Not CBool(lblUMID1.Text.ToUpper.Equals(ScaleUMID))
+        nudQtyUM1.Enabled = Not lblUMID1.Text.ToUpper.Equals(ScaleUMID)
         ' Units equal to ScaleUMID stay read-only because they come from the scale. ScaleUMID is
         ' still KG here, since no reading has been taken yet.
-        nudQtyUM2.Enabled = Not CBool(lblUMID2.Text.ToUpper.Equals(ScaleUMID))
-        nudQtyUM3.Enabled = Not CBool(lblUMID3.Text.ToUpper.Equals(ScaleUMID))
+        nudQtyUM2.Enabled = Not lblUMID2.Text.ToUpper.Equals(ScaleUMID)
+        nudQtyUM3.Enabled = Not lblUMID3.Text.ToUpper.Equals(ScaleUMID)
         Call SaveEnable()
 
     End Sub
