@@ -25,7 +25,7 @@ Partial Public Class FA_frmLiquidation
             .Controls.Add(EntryBar)
             .Location = New Point(164, 0)
             .Name = "FlyoutPanel1"
-            .Options.AnchorType = CType(5, PopupToolWindowAnchor)
+            .Options.AnchorType = PopupToolWindowAnchor.Left
             .Options.AnimationType = PopupToolWindowAnimation.Slide
             .Options.CloseOnHidingOwner = False
             .Options.CloseOnOuterClick = True
