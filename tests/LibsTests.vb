@@ -180,6 +180,15 @@ Public Class LibsTests
         Assert.Equal("One thousand two hundred fifty USD", JS_Funs.JS_MoneyByWord(1250D, "EG", "USD"))
     End Sub
 
+    <Fact>
+    Public Sub MoneyByWord_VietnameseKeepsTheSignOfTheNumberItIsGiven()
+        Dim word As New JS_DocSoVN With {.Number = -5D}
+        Assert.Equal("Âm năm đồng.", word.ToWord())
+        Assert.Equal("Âm năm đồng.", word.ToWord())
+        word.Number = 5D
+        Assert.Equal("Năm đồng.", word.ToWord())
+    End Sub
+
     Private Shared Sub Focus(screen As Form, field As String, value As String)
         Dim list = Session.Find(Of GridView)(screen, "dgvList")
         list.FocusedRowHandle = RowOf(list, field, value)

@@ -282,11 +282,13 @@ Public Class JS_DocSoVN
         Return rel.Substring(0, 1).ToUpper & rel.Substring(1, rel.Length - 1)
     End Function
     Private Sub Analysis()
-        ' Number is made non-negative here and the sign is kept in IsMinus, so after ToWord
-        ' the property no longer holds the negative value.
+        ' Number is made non-negative while the groups are split and the sign is kept in
+        ' IsMinus; Number is set back below, so the property keeps the value it was given.
         If Number < 0 Then
             IsMinus = True
             Number = -Number
+        Else
+            IsMinus = False
         End If
         If Number > 0 Then
             If Number = JS_Round(Number, 0) Then
@@ -303,6 +305,7 @@ Public Class JS_DocSoVN
             GroupEven = 0
             GroupOdd = 0
         End If
+        If IsMinus Then Number = -Number
 
         Dim str As String = GroupEven.ToString("0")
         ' The digit count sets how many three-digit groups there are, e.g. 1234567 has 7
