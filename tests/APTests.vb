@@ -129,6 +129,13 @@ Public Class APTests
     End Sub
 
     <Fact>
+    Public Sub PrintListed_FirstLoadWithoutAFilterListsTheRowsOfItsList()
+        Dim listed As New Welvotro.AP.CZ_clsPrintListed With {.ListID = "ADB"}
+        listed.DataLoad("")
+        Assert.Contains("CN01", listed.DataList.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("PrintID"))))
+    End Sub
+
+    <Fact>
     Public Sub TaskPanel_AddsATaskToTheEntryAndListsIt()
         Exec("DELETE FROM AP_tblTask WHERE MenuID = 'TEMP2' AND MRowID = 'APT9'")
         Dim main = Session.Open("TEMP2").MdiParent

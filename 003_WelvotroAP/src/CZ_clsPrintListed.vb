@@ -28,6 +28,8 @@ Public Class CZ_clsPrintListed
     End Sub
 
     Public Sub DataLoad(_Where As String)
+        ' An empty FilterID falls back to ListID before the query, as in DataDel and DataSave.
+        If FilterID.Equals("") Then FilterID = ListID
         With JS_SVR
             .SqlCmdType = CommandType.StoredProcedure
             .SqlText = "CZ_spPrintListed_Find"
@@ -38,9 +40,6 @@ Public Class CZ_clsPrintListed
             .SqlParaAdd("@Where", _Where)
             DataList = .ReturnDataTable
         End With
-        ' The fallback comes after the query, so this load uses FilterID as it was before the
-        ' call.
-        If FilterID.Equals("") Then FilterID = ListID
     End Sub
 
     Public Sub DataDel()
