@@ -889,4 +889,23 @@ Public Class PMTests
         Assert.Equal(Today.AddDays(30), period.Date1)
         Assert.Null(Session.Find(Of DevExpress.XtraGrid.GridControl)(screen, "dgcGrid").DataSource)
     End Sub
+
+    ' PO's list: a row's menu offers PM84, which prints that order's delivery schedule up to its last delivery date.
+    <Fact>
+    Public Sub Order_RowMenuPrintsTheOrdersDeliverySchedule()
+        Clear()
+        Exec("DELETE FROM PM_tblOrderItem WHERE MRowID = 'T9MSD'")
+        Exec("REPLACE INTO PM_tblOrder (MRowID, OrderID, OrderDate, ObjectID, BranchID, TransID, OrglID, iApp, iClosed, IsParent) VALUES ('T9MSD', 'T9MSD', CURDATE(), '" & Vendor & "', '" & JS_BranchID & "', 'PO', 'VND', 3, 0, 0)")
+        Exec("INSERT INTO PM_tblOrderItem (RowID, MRowID, ItemID, StoreID, UMID, QtyUM, QtyUM1, DevDate) VALUES ('T9MSDD', 'T9MSD', '" & Item & "', '" & Store & "', 'KG', 10, 10, CURDATE() + INTERVAL 2 DAY)")
+        Dim screen = Session.Open("PO")
+        Dim list = Session.Find(Of JS_GridView)(screen, "dgvList")
+        Dim hit As New DevExpress.XtraGrid.Views.Grid.ViewInfo.GridHitInfo With {.RowHandle = Enumerable.Range(0, list.RowCount).Single(Function(i) CStr(list.GetRowCellValue(i, "OrderID")) = "T9MSD")}
+        Dim e As New PopupMenuShowingEventArgs(GridMenuType.Row, New DevExpress.XtraGrid.Menu.GridViewMenu(list), hit, Point.Empty)
+        list.MenuShowing(e)
+        e.Menu.Items.Cast(Of DevExpress.Utils.Menu.DXMenuItem).Single(Function(m) "PM84".Equals(m.Tag)).OnClick()
+        Application.DoEvents()
+        Assert.Contains("T9MSD", Preview(screen, "PM84"))
+        Dim schedule = screen.MdiParent.MdiChildren.OfType(Of Welvotro.PM.PM_rptPOSchd).Single()
+        Assert.Equal(Today.AddDays(2), Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(schedule, "AP_PeriodDate1").Date2)
+    End Sub
 End Class

@@ -109,7 +109,8 @@ BEGIN
 END //
 
 -- The orders of TransID (all of them for the document that picks from them) that Where (alias P = the order) selects, with the fields the header binds and the lines' totals;
--- iColor, on UserID's own orders, what the dashboard's tile counts, as SO's list.
+-- iColor, on UserID's own orders, what the dashboard's tile counts, as SO's list; Date1 and Date2, the lines' first and last delivery dates
+-- (the order date without lines), the period of the row menu's delivery schedule (PM84).
 CREATE PROCEDURE PM_spOrder_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
     SET @PM_TransID = TransID, @PM_user = IFNULL(UserID, '');
@@ -117,7 +118,9 @@ BEGIN
         'o.OrderID AS DocumentID, o.OrderDate AS DocumentDate, IFNULL(c.ObjectName1, '''') AS ObjectName1, PM_fnOrderProgr(o.MRowID) AS ProgrPO, ',
         'IF(o.CreatorID = @PM_user, PM_fnOrderColor(o.MRowID), 0) AS iColor, ',
         '(SELECT IFNULL(SUM(d.OrglAmt), 0) FROM PM_tblOrderItem d WHERE d.MRowID = o.MRowID) AS OrglAmt, ',
-        '(SELECT IFNULL(SUM(d.BaseAmt), 0) FROM PM_tblOrderItem d WHERE d.MRowID = o.MRowID) AS BaseAmt ',
+        '(SELECT IFNULL(SUM(d.BaseAmt), 0) FROM PM_tblOrderItem d WHERE d.MRowID = o.MRowID) AS BaseAmt, ',
+        '(SELECT IFNULL(MIN(d.DevDate), o.OrderDate) FROM PM_tblOrderItem d WHERE d.MRowID = o.MRowID) AS Date1, ',
+        '(SELECT IFNULL(MAX(d.DevDate), o.OrderDate) FROM PM_tblOrderItem d WHERE d.MRowID = o.MRowID) AS Date2 ',
         'FROM PM_tblOrder o LEFT JOIN CL_tblObjectList c ON c.ObjectID = o.ObjectID ',
         'WHERE (o.TransID = ? OR ? NOT IN (SELECT x.TransID FROM PM_tblOrder x))) P ',
         IFNULL(`Where`, ''), ' ORDER BY P.OrderDate, P.OrderID');

@@ -152,6 +152,30 @@ Public Module PM_Print
             .ParaFR.IsThrilldown = False
         End With
     End Sub
+    Public Sub POSchd(ByVal paraFR As JS_ParaFR)
+        Dim oAllow As New JS_MenuAllow
+        With oAllow
+            .MenuID = "PM84"
+            .UserID = JS_LoginID
+            .BranchID = paraFR.BranchID
+            .AllowGet()
+            If .IsRun = False Then
+                Return
+            End If
+        End With
+
+        Dim oForm As Object = JS_GetOpenedForm("PM_rptPOSchd")
+        If oForm Is Nothing Then oForm = New PM_rptPOSchd
+        With oForm
+            .MenuAllow = oAllow
+            .ParaFR = paraFR
+            .ParaFR.IsThrilldown = True
+            .MdiParent = JS_MainForm
+            .Show()
+            .Activate()
+            .ParaFR.IsThrilldown = False
+        End With
+    End Sub
     Public Sub POparent(ByVal paraFR As JS_ParaFR)
         Dim oAllow As New JS_MenuAllow
         With oAllow

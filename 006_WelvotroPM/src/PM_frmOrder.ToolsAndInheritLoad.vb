@@ -493,10 +493,11 @@ L0:
             .OptionText = Text & ": " & .POID
         End With
 
-        ' Only PM81, PM83 and PM85 print, and any other tag prints nothing.
+        ' Only PM81, PM83, PM84 and PM85 print, and any other tag prints nothing.
         Select Case sender.Tag
             Case "PM81" : PM_Print.POTrial(_Para)
             Case "PM83" : PM_Print.PODev(_Para)
+            Case "PM84" : PM_Print.POSchd(_Para)
             Case "PM85" : PM_Print.POparent(_Para)
         End Select
     End Sub

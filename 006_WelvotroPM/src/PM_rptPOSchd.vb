@@ -172,6 +172,22 @@ Public Class PM_rptPOSchd
         End Try
         Return bRes
     End Function
+    Private Sub Me_Activated(sender As Object, e As EventArgs) Handles Me.Activated
+        ' A drill-down (PM_Print.POSchd) fills the filters once and runs the report through the
+        ' same date checks as the print bar.
+        If ParaFR.IsThrilldown Then
+            AP_Branch1.Text = ParaFR.BranchID
+            AP_Branch1.IsBranch = ParaFR.IsBranch
+            AP_PeriodDate1.PeriodID = ParaFR.PeriodID
+            AP_PeriodDate1.Date1 = ParaFR.Date1
+            AP_PeriodDate1.Date2 = ParaFR.Date2
+            AP_POListed1.Text = ParaFR.POID
+            optPO.Value = CByte(ParaFR.iFilter)
+            optObj.Value = CByte(ParaFR.iReport)
+            ParaFR.IsThrilldown = False
+            If BefPrint() Then Me.Print(CByte(ParaFR.iReturn))
+        End If
+    End Sub
     Private Sub Me_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         With AP_Branch1
             .Listed.SessionID = ParaFR.SessionID

@@ -8,6 +8,6 @@ INSERT INTO AP_tblGridMenu (GridID, MenuID, LangID, MenuText, iRow, IsGroup) VAL
 ('PR', 'PM61', 'EG', 'Purchase request status', 1, 0), ('PR', 'PM62', 'EG', 'Price comparisons', 2, 0),
 ('PR', 'PM63', 'EG', 'Purchase orders', 3, 0),
 ('PO', 'PM81', 'VN', N'Đơn đặt hàng: Tình trạng nhận hàng', 1, 0), ('PO', 'PM83', 'VN', N'Đơn đặt hàng: Phiếu mua hàng', 2, 0),
-('PO', 'PM85', 'VN', N'Đơn đặt hàng tổng: Tình trạng đặt hàng', 3, 0),
+('PO', 'PM85', 'VN', N'Đơn đặt hàng tổng: Tình trạng đặt hàng', 3, 0), ('PO', 'PM84', 'VN', N'Đơn đặt hàng: Lịch hẹn nhận hàng', 4, 0),
 ('PO', 'PM81', 'EG', 'Purchase order: receipt status', 1, 0), ('PO', 'PM83', 'EG', 'Purchase order: receipts', 2, 0),
-('PO', 'PM85', 'EG', 'Parent purchase order: order status', 3, 0);
+('PO', 'PM85', 'EG', 'Parent purchase order: order status', 3, 0), ('PO', 'PM84', 'EG', 'Purchase order: delivery schedule', 4, 0);
