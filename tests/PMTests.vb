@@ -908,4 +908,24 @@ Public Class PMTests
         Dim schedule = screen.MdiParent.MdiChildren.OfType(Of Welvotro.PM.PM_rptPOSchd).Single()
         Assert.Equal(Today.AddDays(2), Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(schedule, "AP_PeriodDate1").Date2)
     End Sub
+
+    ' The receipts against orders (PM83) show in their value band a line's amount before VAT, its VAT and its total.
+    <Fact>
+    Public Sub POLogs_ShowTheTotalInTheValueBand()
+        Clear()
+        Exec("DELETE FROM PM_tblOrderItem WHERE MRowID = 'T9MLG'")
+        Exec("REPLACE INTO PM_tblOrder (MRowID, OrderID, OrderDate, ObjectID, BranchID, TransID, OrglID, iApp, iClosed, IsParent) VALUES ('T9MLG', 'T9MLG', CURDATE(), '" & Vendor & "', '" & JS_BranchID & "', 'PO', 'VND', 3, 0, 0)")
+        Exec("INSERT INTO PM_tblOrderItem (RowID, MRowID, ItemID, StoreID, UMID, QtyUM, QtyUM1, DevDate) VALUES ('T9MLGD', 'T9MLG', '" & Item & "', '" & Store & "', 'KG', 10, 10, CURDATE())")
+        Dim receipt = SavedDoc("PI", 5D, 20000D, "T9MLGD")
+        Exec("UPDATE PM_tblReceiveItem SET BaseAmtVat = 10000 WHERE MRowID = '" & receipt & "'")
+        Dim screen = Session.Open("PM83")
+        Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date1 = Today
+        Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(screen, "AP_PeriodDate1").Date2 = Today
+        Session.Press(screen, "btnGrid")
+        Dim grid = Session.Find(Of DevExpress.XtraGrid.Views.BandedGrid.BandedGridView)(screen, "dgbGrid")
+        Dim band = grid.Bands.Single(Function(b) b.Caption = "Giá trị")
+        Assert.Equal({"BaseAmtBefVat", "BaseAmtVat", "BaseAmtAftVat"}, band.Columns.Select(Function(c) c.FieldName))
+        Dim row = Enumerable.Range(0, grid.RowCount).Single(Function(i) CStr(grid.GetRowCellValue(i, "MRowID")) = receipt)
+        Assert.Equal("110000", CDec(grid.GetRowCellValue(row, "BaseAmtAftVat")).ToString("0"))
+    End Sub
 End Class

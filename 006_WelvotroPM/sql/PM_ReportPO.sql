@@ -80,7 +80,7 @@ BEGIN
     CREATE TEMPORARY TABLE PM_tmpOut AS
     SELECT e.TransID, e.MRowID, e.DocumentID, e.DocumentDate, e.Memo1, p.ObjectID, p.ObjectName1, p.POID, p.OrderDate AS PODate, p.MPID,
            p.SOID, p.PRID, p.ItemID, p.ItemName1, p.ItemGrpID, i.ColorID, i.SizeID, i.UMID, p.UMName, i.QtyUM, IFNULL(c.UMID1, '') AS UM1Name,
-           i.QtyUM1, IFNULL(c.UMID2, '') AS UM2Name, i.QtyUM2, i.BaseAmtBefVat, i.BaseAmtVat, e.CreatorID, e.CreatedDate
+           i.QtyUM1, IFNULL(c.UMID2, '') AS UM2Name, i.QtyUM2, i.BaseAmtBefVat, i.BaseAmtVat, i.BaseAmtBefVat + i.BaseAmtVat AS BaseAmtAftVat, e.CreatorID, e.CreatedDate
       FROM PM_tmpPO p JOIN PM_tblReceiveItem i ON i.PODRowID = p.RowID JOIN GA_tblEntry e ON e.MRowID = i.MRowID AND e.TransID = 'PI'
       LEFT JOIN CL_tblItemList c ON c.ItemID = i.ItemID
      WHERE e.DocumentDate BETWEEN Date1 AND Date2

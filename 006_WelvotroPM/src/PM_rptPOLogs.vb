@@ -59,7 +59,7 @@ Public Class PM_rptPOLogs
             .Visible = Not AP.AP_Shared.DefaultPM.IsOnlyQty
             .Columns.Add(dgbGrid.Columns("BaseAmtBefVat"))
             .Columns.Add(dgbGrid.Columns("BaseAmtVat"))
-            .Columns.Add(dgbGrid.Columns("BaseAmtBefVat"))
+            .Columns.Add(dgbGrid.Columns("BaseAmtAftVat"))
         End With
 
         'Thông tin khác
