@@ -185,6 +185,22 @@ Public Class HKTests
         Assert.Equal(0, CType(screen, JS_Form).iStatus)
     End Sub
 
+    ' HKX1's class picker, add (F2) by a user who may run HKC: the class catalog opens.
+    <Fact>
+    Public Sub Collect_TheClassPickersAddOpensTheClassCatalog()
+        Dim box = Session.Find(Of JS_Combo)(Session.Open("HKX1"), "cmbClassID")
+        Dim opened As Form = Nothing
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   opened = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Modal AndAlso f.Visible)
+                                   If opened IsNot Nothing Then timer.Stop() : opened.DialogResult = DialogResult.Cancel
+                               End Sub
+        timer.Start()
+        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(box, {New KeyEventArgs(Keys.F2)})
+        timer.Dispose()
+        Assert.IsType(Of HK.HK_frmClass)(opened)
+    End Sub
+
     ' HKX1: the staff of the period's goal sheets that carry the indicator come up, take their values and keep them on reopen.
     <Fact>
     Public Sub Collect_SavesEachStaffMembersValueOfTheIndicatorAndReopensIt()

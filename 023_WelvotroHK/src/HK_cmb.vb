@@ -127,7 +127,7 @@ Public Class HKcmbClass
                 Exit Sub
             End If
         End With
-        Using frm As New HK_frmIndex1
+        Using frm As New HK_frmClass
         With frm
             .MenuAllow = Allow
             If .ShowDialog = DialogResult.OK Then
