@@ -134,6 +134,40 @@ Public Class MZTests
         Assert.Equal(5D, CDec(list.ItemList.Rows(0)("Ratio1")))
     End Sub
 
+    ' MZJ's default ratios (Auto3) edited and saved while the server refuses every write to them: the stored ratios stay.
+    <Fact>
+    Public Sub JobDefault_ASaveThatCantWriteKeepsTheStoredRatios()
+        Clear()
+        Exec("REPLACE INTO MZ_tblJobDefault (JobID, ItemGrpID, Ratio1, Ratio2, Ratio7) VALUES ('J9Z', 'G9Z', 2, 3, 4)")
+        Dim screen = Session.Open("MZJ")
+        Allocation(screen)
+        Dim failed As Exception = Nothing
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   Dim f = Application.OpenForms.OfType(Of MZ_frmJobDefault).FirstOrDefault(Function(x) x.Visible)
+                                   If f Is Nothing Then Return
+                                   timer.Stop()
+                                   Try
+                                       Session.Press(f, "btnEdit")
+                                       Session.Find(Of GridView)(f, "dgvDetail").SetRowCellValue(0, "Ratio1", 5D)
+                                       Session.Press(f, "btnSave")
+                                   Catch ex As Exception
+                                       failed = ex
+                                   End Try
+                                   f.DialogResult = DialogResult.OK
+                               End Sub
+        Exec("CREATE TRIGGER MZ_trgT9Z BEFORE INSERT ON MZ_tblJobDefault FOR EACH ROW SIGNAL SQLSTATE '45000' SET MESSAGE_TEXT = 'refused'")
+        Try
+            timer.Start()
+            Invoke(screen, "btnAuto_MenuItemClick", New Button With {.Tag = "Auto3"}, EventArgs.Empty)
+        Finally
+            timer.Dispose()
+            Exec("DROP TRIGGER MZ_trgT9Z")
+        End Try
+        If failed IsNot Nothing Then Throw failed
+        Assert.Equal({"G9Z 2"}, Rows("SELECT CONCAT(ItemGrpID, ' ', ROUND(Ratio1)) FROM MZ_tblJobDefault WHERE JobID = 'J9Z'"))
+    End Sub
+
     ' MZ92: J9Z's 900 of materials and 300 of overhead go to its two products of 10 units each, materials 2:1 by their ratios, overhead
     ' evenly; each receipt line takes its product's cost, and the reset takes it back.
     <Fact>

@@ -33,9 +33,10 @@ BEGIN
      ORDER BY d.ItemGrpID;
 END //
 
-CREATE PROCEDURE MZ_spJobDefault_Del(IN JobID VARCHAR(50))
+-- Kept: the groups (a comma list) whose rows stay; empty, all of the centre's rows go.
+CREATE PROCEDURE MZ_spJobDefault_Del(IN JobID VARCHAR(50), IN Kept TEXT)
 BEGIN
-    DELETE d FROM MZ_tblJobDefault d WHERE d.JobID = IFNULL(JobID, '');
+    DELETE d FROM MZ_tblJobDefault d WHERE d.JobID = IFNULL(JobID, '') AND FIND_IN_SET(d.ItemGrpID, IFNULL(Kept, '')) = 0;
 END //
 
 CREATE PROCEDURE MZ_spJobDefault_Save(IN JobID VARCHAR(50), IN ItemGrpID VARCHAR(50), IN Ratio1 DECIMAL(18,4), IN Ratio2 DECIMAL(18,4),
@@ -65,9 +66,10 @@ BEGIN
      ORDER BY a.ItemID;
 END //
 
-CREATE PROCEDURE MZ_spJobAllo_Del(IN JobID VARCHAR(50), IN Date2 DATE)
+-- Kept: the products (a comma list) whose rows stay; empty, all of the centre's rows at Date2 go.
+CREATE PROCEDURE MZ_spJobAllo_Del(IN JobID VARCHAR(50), IN Date2 DATE, IN Kept TEXT)
 BEGIN
-    DELETE a FROM MZ_tblJobAllo a WHERE a.JobID = IFNULL(JobID, '') AND a.Date2 = Date2;
+    DELETE a FROM MZ_tblJobAllo a WHERE a.JobID = IFNULL(JobID, '') AND a.Date2 = Date2 AND FIND_IN_SET(a.ItemID, IFNULL(Kept, '')) = 0;
 END //
 
 CREATE PROCEDURE MZ_spJobAllo_Save(IN Date2 DATE, IN JobID VARCHAR(50), IN ItemID VARCHAR(50), IN Ratio1 DECIMAL(18,4),

@@ -35,13 +35,14 @@ Public Class MZ_clsJobAllo
             ItemList = .ReturnDataTable
         End With
     End Sub
-    Function ItemDel() As Boolean
+    Function ItemDel(Optional ByVal Kept As String = "") As Boolean
         With JS_SVR
             .SqlCmdType = CommandType.StoredProcedure
             .SqlText = "MZ_spJobAllo_Del"
             .SqlParaClear()
             .SqlParaAdd("@JobID", JobID)
             .SqlParaAdd("@Date2", Date2)
+            .SqlParaAdd("@Kept", Kept)
             Return .ExecNonTrans
         End With
     End Function

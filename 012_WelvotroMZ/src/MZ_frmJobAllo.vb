@@ -274,10 +274,11 @@ Public Class MZ_frmJobAllo
         End With
     End Sub
     Private Sub JS_ActionBar1_ClickSave(sender As Object, e As EventArgs) Handles JS_ActionBar1.ClickSave
-        ' ItemDel runs before ItemSave. If either returns False, iStatus stays as it is and the
-        ' grid is not reloaded.
-        If List.ItemDel() = False Then Exit Sub
+        ' ItemSave runs before ItemDel, which then deletes the stored rows that the grid no longer
+        ' holds, so a failed write leaves them. If either returns False, iStatus stays as it is and
+        ' the grid is not reloaded.
         If List.ItemSave() = False Then Exit Sub
+        If List.ItemDel(String.Join(",", List.ItemList.Rows.Cast(Of DataRow).Select(Function(r) r("ItemID")))) = False Then Exit Sub
         iStatus = 1
         ItemData()
     End Sub

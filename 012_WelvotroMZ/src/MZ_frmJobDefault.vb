@@ -45,21 +45,21 @@ Public Class MZ_frmJobDefault
         'dgcDetail
         dgcDetail.DataSource = ItemGrp
     End Sub
-    Private Function DataDel() As Boolean
+    Private Function DataDel(Optional ByVal Kept As String = "") As Boolean
         With JS_SVR
             .SqlCmdType = CommandType.StoredProcedure
             .SqlText = "MZ_spJobDefault_Del"
             .SqlParaClear()
             .SqlParaAdd("@JobID", JobID)
+            .SqlParaAdd("@Kept", Kept)
             Return .ExecNonTrans
 
         End With
     End Function
     Private Function DataSave() As Boolean
         Dim nRow As Integer
-        ' Unchanged rows are re-marked as Added so they are written again, because ClickSave has
-        ' already deleted every stored row for this JobID. Deleted rows are skipped and stay
-        ' deleted.
+        ' Unchanged rows are re-marked as Added so every grid row is written again. Deleted rows
+        ' are skipped; ClickSave then deletes the stored rows that the grid no longer holds.
         For nRow = 0 To ItemGrp.Rows.Count - 1
             If ItemGrp.Rows(nRow).RowState = DataRowState.Deleted Then Continue For
             If ItemGrp.Rows(nRow).RowState = DataRowState.Unchanged Then
@@ -158,10 +158,10 @@ Public Class MZ_frmJobDefault
     End Sub
 
     Private Sub JS_ActionBar1_ClickSave(ByVal sender As Object, ByVal e As System.EventArgs) Handles JS_ActionBar1.ClickSave
-        ' Saving replaces the list: all stored rows for this JobID are deleted first, then the
-        ' grid rows are inserted.
-        If Not DataDel() Then Exit Sub
+        ' Saving replaces the list: the grid rows are written first, then the stored rows for this
+        ' JobID that the grid no longer holds are deleted, so a failed write leaves the stored list.
         If Not DataSave() Then Exit Sub
+        If Not DataDel(String.Join(",", ItemGrp.Rows.Cast(Of DataRow).Select(Function(r) r("ItemGrpID")))) Then Exit Sub
         iStatus = 1
         DataLoad()
     End Sub
