@@ -756,6 +756,18 @@ Public Class CatalogTests
         Assert.Equal(form, opened)
     End Sub
 
+    ' F5 on the size picker lists a size added since the picker was filled.
+    <Fact>
+    Public Sub SizePicker_RefreshListsTheSizeAddedMeanwhile()
+        Exec("DELETE FROM CL_tblItemSize WHERE SizeID = 'T9SZ'")
+        JS_dtSize = Nothing
+        Dim box As New JS_Search
+        Call New CL_slkItemSize With {.Search = box}.DataSet(JS_dtSize.Copy)
+        Exec("INSERT INTO CL_tblItemSize (SizeID, SizeName1) VALUES ('T9SZ', 'Cỡ thử')")
+        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(box, {New KeyEventArgs(Keys.F5)})
+        Assert.Single(CType(box.DataSource, DataTable).Select("SizeID = 'T9SZ'"))
+    End Sub
+
     <Fact>
     Public Sub ItemList_BalanceOfTheSelectedItemListsThatItemAlone()
         Exec("DELETE FROM CL_tblItemList WHERE ItemID = 'T9BA'")

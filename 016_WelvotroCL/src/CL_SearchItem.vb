@@ -109,6 +109,7 @@ Public Class CL_slkItemSize
         ' IsRefresh is set only after DataLoad returns. If the query throws, the flag stays False
         ' and the next refresh tries again.
         DataLoad()
+        DataSet(JS_Common.JS_dtSize)
         If Me.Search IsNot Nothing Then
             Me.Search.IsRefresh = True
         Else
@@ -241,6 +242,7 @@ Public Class CL_slkItemAbc
         End If
 
         DataLoad()
+        DataSet(JS_Common.JS_dtAbc)
         If Me.Search IsNot Nothing Then
             Me.Search.IsRefresh = True
         Else
