@@ -768,6 +768,22 @@ Public Class CatalogTests
         Assert.Single(CType(box.DataSource, DataTable).Select("SizeID = 'T9SZ'"))
     End Sub
 
+    ' F3 on the property-value picker lists the values of its own property alone.
+    <Fact>
+    Public Sub PropertyValuePicker_FindListsItsPropertysValuesAlone()
+        Exec("DELETE FROM CL_tblItemProV WHERE ProperID IN ('T9PA', 'T9PB')")
+        Exec("INSERT INTO CL_tblItemProV (ProperID, ValueID, ValueName1) VALUES ('T9PA', 'T9VA', 'Đỏ'), ('T9PB', 'T9VB', 'Cỡ lớn')")
+        Dim combo As New JS_Combo
+        Call New CL_cmbItemPro With {.Combo = combo, .ProperID = "T9PA"}.DataLoad()
+        Dim listed As String() = Nothing
+        OnDialog(Of Welvotro.AP.AP_frmPrintListed)(Sub(f)
+                                                       Session.Find(Of JS_FindBar)(f, "JS_FindBar1").Find()
+                                                       listed = f.Listed.DataList.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("PrintID"))).Where(Function(id) id = "T9VA" OrElse id = "T9VB").ToArray()
+                                                       f.DialogResult = DialogResult.Cancel
+                                                   End Sub, Sub() GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(combo, {New KeyEventArgs(Keys.F3)}))
+        Assert.Equal({"T9VA"}, listed)
+    End Sub
+
     <Fact>
     Public Sub ItemList_BalanceOfTheSelectedItemListsThatItemAlone()
         Exec("DELETE FROM CL_tblItemList WHERE ItemID = 'T9BA'")

@@ -77,8 +77,8 @@ Public Class CL_cmbItemPro
             .Listed.ListID = "CLIPR"
             .Listed.FilterID = "CLIPR"
             .Listed.MenuID = "CLIPR"
-            ' An empty Except passes no extra filter to the list.
-            .Listed.Except = ""
+            ' Only values of the property given by ProperID are listed, as in DataLoad.
+            .Listed.Except = "(ProperID='" & Replace(ProperID, "'", "''") & "')"
             If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
                 If ComboX Is Nothing Then
                     Combo.Text = .EntryID
