@@ -357,6 +357,21 @@ Public Class MMTests
         Assert.Equal("T38O-7", issue.ItemCM_Get()("MOID"))
     End Sub
 
+    ' An issue whose second object and branch differ from its first: the save keeps each as the voucher holds it.
+    <Fact>
+    Public Sub MaterialIssue_SavesItsSecondObjectAndBranch()
+        Dim issue As New MM.MM_clsMaterial With {.Trans = New JS_clsTrans With {.TransID = "ME"}, .SessionID = "T38S22", .iSave = 2}
+        issue.ListLoad(" WHERE 1 = 0")
+        Dim r = issue.ListAdd()
+        r("DocumentID") = "T38E-22" : r("ObjectID") = "T38B1" : r("ObjectID2") = "T38B2" : r("BranchID2") = "T38C2"
+        Try
+            Assert.True(issue.ListSave())
+            Assert.Equal({"T38B2|T38C2"}, Rows("SELECT ObjectID2, BranchID2 FROM IM_tblMove WHERE MRowID = '" & CStr(r("MRowID")) & "'"))
+        Finally
+            Exec("CALL IM_spMove_Del('', '" & CStr(r("MRowID")) & "', '')")
+        End Try
+    End Sub
+
     ' An order takes from a plan what the plan's line still lacks in orders: 50 planned, 20 ordered by another order, 30 left.
     <Fact>
     Public Sub Order_TakesWhatThePlanStillLacksInOrders()
