@@ -372,6 +372,18 @@ Public Class MMTests
         End Try
     End Sub
 
+    ' An order's labels: of its two, the one deleted before the save is gone from the stored ones.
+    <Fact>
+    Public Sub OrderLabel_ADeletedLabelIsRemovedOnSave()
+        Exec("DELETE FROM MM_tblOrderLabel WHERE MRowID = 'T38O24'")
+        Exec("INSERT INTO MM_tblOrderLabel (RowID, MRowID, ViewI3ID, LabelNo) VALUES ('T38L1', 'T38O24', '" & Product & "||', 'L1'), ('T38L2', 'T38O24', '" & Product & "||', 'L2')")
+        Dim labels As New MM.MM_clsOrderLabel With {.MRowID = "T38O24"}
+        labels.LabelLoad()
+        labels.LabelData.Rows(0).Delete()
+        Assert.True(labels.ItemFSave())
+        Assert.Equal({"L2"}, Rows("SELECT LabelNo FROM MM_tblOrderLabel WHERE MRowID = 'T38O24'"))
+    End Sub
+
     ' An order takes from a plan what the plan's line still lacks in orders: 50 planned, 20 ordered by another order, 30 left.
     <Fact>
     Public Sub Order_TakesWhatThePlanStillLacksInOrders()

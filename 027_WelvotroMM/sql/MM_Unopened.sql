@@ -226,10 +226,16 @@ BEGIN
     SELECT l.RowID, l.MRowID, l.ViewI3ID, l.LabelNo FROM MM_tblOrderLabel l WHERE l.MRowID = MRowID ORDER BY l.LabelNo, l.RowID;
 END //
 
-CREATE PROCEDURE MM_spOrderLabel_Save(IN RowID VARCHAR(20), IN MRowID VARCHAR(20), IN ViewI3ID VARCHAR(160), IN LabelNo VARCHAR(20), IN CreatorID VARCHAR(20))
+-- One label row (RowState Deleted: the label is removed).
+CREATE PROCEDURE MM_spOrderLabel_Save(IN RowID VARCHAR(20), IN MRowID VARCHAR(20), IN ViewI3ID VARCHAR(160), IN LabelNo VARCHAR(20), IN CreatorID VARCHAR(20),
+    IN RowState VARCHAR(10))
 BEGIN
-    REPLACE INTO MM_tblOrderLabel (RowID, MRowID, ViewI3ID, LabelNo, CreatorID)
-    VALUES (RowID, IFNULL(MRowID, ''), IFNULL(ViewI3ID, ''), IFNULL(LabelNo, ''), IFNULL(CreatorID, ''));
+    IF IFNULL(RowState, '') = 'Deleted' THEN
+        DELETE l FROM MM_tblOrderLabel l WHERE l.RowID = RowID;
+    ELSE
+        REPLACE INTO MM_tblOrderLabel (RowID, MRowID, ViewI3ID, LabelNo, CreatorID)
+        VALUES (RowID, IFNULL(MRowID, ''), IFNULL(ViewI3ID, ''), IFNULL(LabelNo, ''), IFNULL(CreatorID, ''));
+    END IF;
 END //
 
 DELIMITER ;

@@ -16,9 +16,8 @@ Public Class MM_clsOrderLabel
 
     ' 儲存製令資料
     Public Function ItemFSave() As Boolean
-        ' AcceptChanges drops deleted rows and marks the rest Unchanged. The loop then marks every
-        ' row Added, so TableSave sends the whole table as inserts, not only the edited rows.
-        LabelData.AcceptChanges()
+        ' The loop marks every unchanged row Added, so TableSave sends the whole table, not only the
+        ' edited rows; deleted rows stay Deleted and are sent so the procedure removes them.
         ' 設定所有資料列為新增
         For i As Integer = 0 To LabelData.Rows.Count - 1
             If LabelData.Rows(i).RowState = DataRowState.Deleted Then Continue For
