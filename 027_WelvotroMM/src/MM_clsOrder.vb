@@ -614,12 +614,12 @@ Public Class MM_clsOrder
             .SqlParaAdd("@BranchID", _RowCur("BranchID"))
             .SqlParaAdd("@ObjectID", _RowCur("ObjectID"))
             ' Replaces ItemFData with a new table, so the views must be rebuilt from it. ItemSplit
-            ' does that on the next line.
+            ' does that once its nulls are fixed.
             ItemFData = .ReturnDataTable()
         End With
 
-        ItemSplit()
         JS_FixNull(ItemFData)
+        ItemSplit()
     End Sub
     '------------------------------------------------------------------------------------------------------------------------
     Public Function IsOverItemF1() As Boolean
