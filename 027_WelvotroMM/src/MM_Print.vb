@@ -467,6 +467,39 @@ Public Module MM_Print
         _MA = Nothing
     End Sub
     ''' <summary>
+    ''' Opens MM_rptMOschd for MM84 with the same steps as MPTrial.
+    ''' </summary>
+    Public Sub MOschd(ByVal _ParaFR As JS_ParaFR)
+        Dim _MA As New JS_MenuAllow
+        With _MA
+            .MenuID = "MM84"
+            .UserID = JS_LoginID
+            .BranchID = "%"
+
+            .AllowLoad()
+            If .IsRun = False Then Exit Sub
+        End With
+
+        Dim _Form = JS_GetOpenedForm("MM_rptMOschd")
+        If _Form Is Nothing Then
+            _Form = New MM_rptMOschd
+        End If
+        With _Form
+            .MenuAllow = _MA
+            .ParaFR = _ParaFR
+
+            .ParaFR.IsThrilldown = True
+            .MdiParent = JS_MainForm
+            .Show()
+            .Activate()
+            .ParaFR.IsThrilldown = False
+        End With
+
+        _Form = Nothing
+
+        _MA = Nothing
+    End Sub
+    ''' <summary>
     ''' Opens MM_rptMOListMF for MM87 with the same steps as MPTrial.
     ''' </summary>
     Public Sub MOListMFF(ByVal _ParaFR As JS_ParaFR)

@@ -418,6 +418,7 @@ L0:
             Case "MM81" : MM_Print.MOTrialF(Rpt)
             Case "MM82" : MM_Print.MOTrialM(Rpt)
             Case "MM83" : MM_Print.MOBalM(Rpt)
+            Case "MM84" : MM_Print.MOschd(Rpt)
             Case "MM85" : MM_Print.MOListME(Rpt)
             Case "MM86" : MM_Print.MOListMFM(Rpt)
             Case "MM87" : MM_Print.MOListMFF(Rpt)
