@@ -1432,6 +1432,30 @@ Public Class IMTests
         Assert.Equal({"150", "150"}, Rows("SELECT CAST(i.CostAmt AS SIGNED) FROM IM_tblEntryItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID WHERE i.ItemID = '" & Item & "' AND e.TransID = 'IE'"))
     End Sub
 
+    ' IMZ2 on a set of several branches with CN02 picked in its branch box: the clean-up takes out the 100 left on CN02's stock of 0
+    ' under CN02, the branch that was costed.
+    <Fact>
+    Public Sub AverageCost_CleansUpTheBranchPickedOnTheScreen()
+        Clear()
+        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('632T9M', 'Giá vốn thử', 7)")
+        Exec("INSERT IGNORE INTO IM_tblViewScale (ItemGrpID, CostAcctID) SELECT ItemGrpID, '632T9M' FROM CL_tblItemGrp")
+        For Each d In {Stock("II", S1, 1D, 100D, Today), Stock("IE", S1, 1D, 0D, Today)}
+            Exec("UPDATE GA_tblEntry SET BranchID = 'CN02' WHERE MRowID = '" & CStr(d.ListPosition()("MRowID")) & "'")
+        Next
+        Dim multi = AP.AP_Shared.SetupAD.IsMultiBranch
+        AP.AP_Shared.SetupAD.IsMultiBranch = True
+        Try
+            If Not Application.OpenForms.OfType(Of Welvotro.frmMain).Any() Then Call New Welvotro.frmMain().Show()
+            OnDialog(Of IM_frmViewAvg2)(Sub(f)
+                                            Session.Find(Of AP.AP_ucBranch)(f, "AP_Branch1").Text = "CN02"
+                                            Session.Press(Session.Find(Of Control)(f, "JS_PrintBar1"), "btnPrint")
+                                        End Sub, Sub() AP.AP_Menu.MenuMdi(New JS_MenuAllow With {.MenuID = "IMZ2"}))
+        Finally
+            AP.AP_Shared.SetupAD.IsMultiBranch = multi
+        End Try
+        Assert.Equal({"CN02 100"}, Rows("SELECT CONCAT(e.BranchID, ' ', ROUND(i.CostAmt)) FROM IM_tblEntryItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID WHERE e.SysID = 'IMZ' AND i.ItemID = '" & Item & "'"))
+    End Sub
+
     ' IML's Print previews the sheet in focus: its store above its item's and its item group's limits.
     <Fact>
     Public Sub SafetyStock_PrintsTheSheetsItemAndGroupLimits()

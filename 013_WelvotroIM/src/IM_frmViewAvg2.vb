@@ -131,8 +131,8 @@ Public Class IM_frmViewAvg2
     Private Function RunScale() As Boolean
         If chkIsScale.Checked Then
             ' With branches separated and "%" chosen, one balancing run is made per branch, each
-            ' with its own EntryID; otherwise the form's BranchID property is used, not the box
-            ' text.
+            ' with its own EntryID; otherwise the branch in the box is used, or the form's BranchID
+            ' property when branches are not separated.
             If AP_Branch1.IsBranch AndAlso AP_Branch1.Text.Equals("%") Then
                 For Each Row As DataRow In dtBranch.Rows
                     ItemAVG.ParaFR.BranchID = Row("BranchID")
@@ -143,7 +143,7 @@ Public Class IM_frmViewAvg2
                     End If
                 Next
             Else
-                ItemAVG.ParaFR.BranchID = BranchID
+                ItemAVG.ParaFR.BranchID = If(AP_Branch1.IsBranch, AP_Branch1.Text, BranchID)
                 ItemAVG.ParaFR.EntryID = ItemAVG.GetAutoID
                 If Not ItemAVG.RunScale() Then
                     JS_PrintBar1.Msg = "Cân vét kho gặp lỗi."
