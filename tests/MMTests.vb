@@ -474,6 +474,24 @@ Public Class MMTests
         Assert.Equal({"T38O-11 " & Material & " 26"}, Enumerable.Range(0, rows.RowCount).Select(Function(i) rows.GetRowCellValue(i, "MOID") & " " & rows.GetRowCellValue(i, "ItemID") & " " & CDec(rows.GetRowCellValue(i, "QtyUM1D")).ToString("0")))
     End Sub
 
+    ' MO's list: a row's menu offers MM84, which opens that order's production schedule over its products' deadlines: 18 still to receive.
+    <Fact>
+    Public Sub Order_RowMenuOpensTheOrdersProductionSchedule()
+        OrderReceived()
+        Exec("UPDATE MM_tblOrderF SET DateTime2 = CURDATE() + INTERVAL 2 DAY WHERE RowID = 'T38F11'")
+        Dim screen = Session.Open("MO")
+        Dim list = Session.Find(Of JS_GridView)(screen, "dgvList")
+        Dim hit As New DevExpress.XtraGrid.Views.Grid.ViewInfo.GridHitInfo With {.RowHandle = Enumerable.Range(0, list.RowCount).Single(Function(i) CStr(list.GetRowCellValue(i, "OrderID")) = "T38O-11")}
+        Dim e As New PopupMenuShowingEventArgs(GridMenuType.Row, New DevExpress.XtraGrid.Menu.GridViewMenu(list), hit, Point.Empty)
+        list.MenuShowing(e)
+        e.Menu.Items.Cast(Of DevExpress.Utils.Menu.DXMenuItem).Single(Function(m) "MM84".Equals(m.Tag)).OnClick()
+        Application.DoEvents()
+        Dim schedule = screen.MdiParent.MdiChildren.OfType(Of MM.MM_rptMOschd).Single()
+        Assert.Equal(Today.AddDays(2), Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(schedule, "AP_PeriodDate1").Date2)
+        Dim rows = Session.Find(Of GridView)(schedule, "dgbGrid")
+        Assert.Equal({"T38O-11 18"}, Enumerable.Range(0, rows.RowCount).Select(Function(i) rows.GetRowCellValue(i, "MOID") & " " & CDec(rows.GetRowCellValue(i, "QtyUM1RM")).ToString("0")))
+    End Sub
+
     ' MM43 with two materials picked in its list: the issue's lines of both.
     <Fact>
     Public Sub MaterialIssued_WithTwoMaterialsPickedShowsBoth()

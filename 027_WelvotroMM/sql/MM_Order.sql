@@ -127,7 +127,8 @@ END //
 -- The orders of TransID (every order for a caller that is not itself an order, MO or OO) that Where selects (alias M = the order; A = the user's right on its branch, read by the list's Except);
 -- number and date also as DocumentID/DocumentDate, which IM's pickers read; ProcPer and ProgrMF how far it is received
 -- (MM_fnOrderProgr), ProgrMM how far its materials are issued (IM's lines out to it, less those back in, over its material lines);
--- iColor, on UserID's own orders, what the dashboard's tile counts, as SO's list.
+-- iColor, on UserID's own orders, what the dashboard's tile counts, as SO's list; Date1 and Date2, its products' first and last
+-- deadlines (the order date without products), the period of the row menu's production schedule (MM84).
 CREATE PROCEDURE MM_spOrder_Find(IN UserID VARCHAR(20), IN TransID VARCHAR(10), IN `Where` TEXT)
 BEGIN
     SET @MM_user = IFNULL(UserID, ''), @MM_trans = IFNULL(TransID, '');
@@ -137,7 +138,9 @@ BEGIN
         'FROM IM_tblEntryItem i JOIN GA_tblEntry e ON e.MRowID = i.MRowID WHERE i.MOMRowID = o.MRowID ',
         'AND NOT (i.IsInput AND EXISTS (SELECT 1 FROM MM_tblOrderF p WHERE p.MRowID = i.MOMRowID AND p.FItemID = i.ItemID))) * 100 ',
         '/ NULLIF((SELECT SUM(m.QtyUM1) FROM MM_tblOrderM m WHERE m.MRowID = o.MRowID), 0))), 0) AS DECIMAL(18,2)) AS ProgrMM, ',
-        '(SELECT IFNULL(SUM(f.QtyUM1), 0) FROM MM_tblOrderF f WHERE f.MRowID = o.MRowID AND f.IsScrap = 0) AS QtyUM1 ',
+        '(SELECT IFNULL(SUM(f.QtyUM1), 0) FROM MM_tblOrderF f WHERE f.MRowID = o.MRowID AND f.IsScrap = 0) AS QtyUM1, ',
+        '(SELECT IFNULL(DATE(MIN(f.DateTime2)), o.OrderDate) FROM MM_tblOrderF f WHERE f.MRowID = o.MRowID AND f.IsScrap = 0) AS Date1, ',
+        '(SELECT IFNULL(DATE(MAX(f.DateTime2)), o.OrderDate) FROM MM_tblOrderF f WHERE f.MRowID = o.MRowID AND f.IsScrap = 0) AS Date2 ',
         'FROM MM_tblOrder o LEFT JOIN CL_tblObjectList c ON c.ObjectID = o.ObjectID ',
         'WHERE (o.TransID = ? OR ? NOT IN (''MO'', ''OO''))) M ',
         'LEFT JOIN (SELECT a.BranchID AS aBranchID, a.iSPC FROM AD_tblMenuAllow a WHERE a.UserID = ? AND a.MenuID = ?) A ON A.aBranchID = M.BranchID ',

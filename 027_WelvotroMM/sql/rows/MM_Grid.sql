@@ -127,10 +127,12 @@ INSERT INTO AP_tblGridMenu (GridID, MenuID, LangID, MenuText, iRow, IsGroup) VAL
 ('MO', 'MM83', 'VN', N'Lệnh SX/GC: Tồn (dư) nguyên liệu', 3, 0), ('MO', 'MM85', 'VN', N'Lệnh SX/GC: Phiếu xuất cấp nguyên liệu', 4, 0),
 ('MO', 'MM86', 'VN', N'Lệnh SX/GC: Phiếu sử dụng nguyên liệu', 5, 0), ('MO', 'MM87', 'VN', N'Lệnh SX/GC: Phiếu nhập kho SX/GC', 6, 0),
 ('MO', 'MM88', 'VN', N'Lệnh SX/GC: Báo cáo kết thúc', 7, 0), ('MO', 'MM89', 'VN', N'Lệnh SX/GC: Cân đối sản xuất', 8, 0),
+('MO', 'MM84', 'VN', N'Lệnh SX/GC: Lịch triển khai sản xuất', 9, 0),
 ('MO', 'MM81', 'EG', 'Order: progress', 1, 0), ('MO', 'MM82', 'EG', 'Order: materials', 2, 0),
 ('MO', 'MM83', 'EG', 'Order: materials held', 3, 0), ('MO', 'MM85', 'EG', 'Order: materials issued', 4, 0),
 ('MO', 'MM86', 'EG', 'Order: materials used', 5, 0), ('MO', 'MM87', 'EG', 'Order: products received', 6, 0),
 ('MO', 'MM88', 'EG', 'Order: closing report', 7, 0), ('MO', 'MM89', 'EG', 'Order: balance', 8, 0),
+('MO', 'MM84', 'EG', 'Order: production schedule', 9, 0),
 ('MFM', 'MM83', 'VN', N'Lệnh SX/GC: Tồn (dư) nguyên liệu', 1, 0), ('MFM', 'MM83', 'EG', 'Order: materials held', 1, 0);
 -- The detailed plan's dialog (MPI): a level's requirement (R) and its item lines (P).
 INSERT INTO AP_tblGridList (GridID, GridName, IsReadOnly, IsCount, IsFilterRow, IsGroupPanel, IsShowFooter) VALUES
