@@ -975,6 +975,26 @@ Public Class OMTests
         Assert.Equal(Item, screen.MdiParent.MdiChildren.OfType(Of CL.CL_frmItemList).Single().MenuAllow.EntryID)
     End Sub
 
+    ' OO's list: a row's menu offers MM84, which prints that order's production schedule up to its product's deadline.
+    <Fact>
+    Public Sub Order_RowMenuPrintsTheOrdersProductionSchedule()
+        Clear()
+        Exec("INSERT INTO MM_tblOrder (MRowID, OrderID, OrderDate, ObjectID, BranchID, TransID) VALUES ('T8OO9', 'T8OO-9', CURDATE(), '" & Vendor & "', '" & JS_BranchID & "', 'OO')")
+        Exec("INSERT INTO MM_tblOrderF (RowID, MRowID, FItemID, QtyUM1, DateTime2) VALUES ('T8OO9F', 'T8OO9', '" & Item & "', 5, CURDATE() + INTERVAL 2 DAY)")
+        Dim screen = Session.Open("OO")
+        Dim list = Session.Find(Of JS_GridView)(screen, "dgvList")
+        Dim hit As New DevExpress.XtraGrid.Views.Grid.ViewInfo.GridHitInfo With {.RowHandle = Enumerable.Range(0, list.RowCount).Single(Function(i) CStr(list.GetRowCellValue(i, "OrderID")) = "T8OO-9")}
+        Dim e As New PopupMenuShowingEventArgs(GridMenuType.Row, New DevExpress.XtraGrid.Menu.GridViewMenu(list), hit, Point.Empty)
+        list.MenuShowing(e)
+        e.Menu.Items.Cast(Of DevExpress.Utils.Menu.DXMenuItem).Single(Function(m) "MM84".Equals(m.Tag)).OnClick()
+        Application.DoEvents()
+        Dim schedule = screen.MdiParent.MdiChildren.OfType(Of Welvotro.MM.MM_rptMOschd).Single()
+        Assert.Equal(Today.AddDays(2), Session.Find(Of Welvotro.AP.AP_ucPeriodDate)(schedule, "AP_PeriodDate1").Date2)
+        Dim preview = screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Last()
+        Assert.Equal("MM84", preview.ParaFR.ReportID)
+        Assert.Contains(Session.Printed(preview), Function(l) l.Contains("T8OO-9"))
+    End Sub
+
     ' OE on a database with no vendor yet: Add starts a new document, the vendor list empty but with its columns.
     <Fact>
     Public Sub Material_AddsWithNoVendorYet()

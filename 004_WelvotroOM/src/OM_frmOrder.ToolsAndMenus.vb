@@ -350,6 +350,7 @@ EndFx:
             Case "MM81" : MM_Print.MOTrialF(ParaFR)
             Case "MM82" : MM_Print.MOTrialM(ParaFR)
             Case "MM83" : MM_Print.MOBalM(ParaFR)
+            Case "MM84" : MM_Print.MOschd(ParaFR)
             Case "MM85" : MM_Print.MOListME(ParaFR)
             Case "MM86" : MM_Print.MOListMFM(ParaFR)
             Case "MM87" : MM_Print.MOListMFF(ParaFR)

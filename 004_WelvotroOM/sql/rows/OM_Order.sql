@@ -47,7 +47,9 @@ INSERT INTO AP_tblGridMenu (GridID, MenuID, LangID, MenuText, iRow, IsGroup) VAL
 ('OO', 'MM83', 'VN', N'Lệnh SX/GC: Tồn (dư) nguyên liệu', 3, 0), ('OO', 'MM85', 'VN', N'Lệnh SX/GC: Phiếu xuất cấp nguyên liệu', 4, 0),
 ('OO', 'MM86', 'VN', N'Lệnh SX/GC: Phiếu sử dụng nguyên liệu', 5, 0), ('OO', 'MM87', 'VN', N'Lệnh SX/GC: Phiếu nhập kho SX/GC', 6, 0),
 ('OO', 'MM88', 'VN', N'Lệnh SX/GC: Báo cáo kết thúc', 7, 0), ('OO', 'MM89', 'VN', N'Lệnh SX/GC: Cân đối sản xuất', 8, 0),
+('OO', 'MM84', 'VN', N'Lệnh SX/GC: Lịch triển khai sản xuất', 9, 0),
 ('OO', 'MM81', 'EG', 'Order: progress', 1, 0), ('OO', 'MM82', 'EG', 'Order: materials status', 2, 0),
 ('OO', 'MM83', 'EG', 'Order: materials balance', 3, 0), ('OO', 'MM85', 'EG', 'Order: materials issued', 4, 0),
 ('OO', 'MM86', 'EG', 'Order: materials used', 5, 0), ('OO', 'MM87', 'EG', 'Order: products received', 6, 0),
-('OO', 'MM88', 'EG', 'Order: closing report', 7, 0), ('OO', 'MM89', 'EG', 'Order: production balance', 8, 0);
+('OO', 'MM88', 'EG', 'Order: closing report', 7, 0), ('OO', 'MM89', 'EG', 'Order: production balance', 8, 0),
+('OO', 'MM84', 'EG', 'Order: production schedule', 9, 0);
