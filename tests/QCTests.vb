@@ -334,6 +334,15 @@ Public Class QCTests
                              Sub() combo.GetType().GetMethod("Me_KeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(combo, {Nothing, New KeyEventArgs(Keys.F2)}))
     End Sub
 
+    <Theory>
+    <InlineData("cmbQCmodeID", GetType(Welvotro.QC.QC_frmQCMode))>
+    <InlineData("cmbStandardID", GetType(Welvotro.QC.QC_frmStandard))>
+    Public Sub Check_AddingFromTheModeOrStandardComboOpensItsOwnList(combo As String, form As Type)
+        Dim box = Session.Find(Of Control)(Session.Open("QC"), combo)
+        OnDialog(Of JS_Form)(Sub(f) Assert.IsType(form, f),
+                             Sub() GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(box, {New KeyEventArgs(Keys.F2)}))
+    End Sub
+
     <Fact>
     Public Sub Standard_UndoingTheAddOnAnEmptyListLeavesNoRowToShow()
         Exec("DELETE FROM QC_tblStandard")

@@ -97,7 +97,7 @@ Public Class QC_cmbQCMode
             .AllowLoad()
             ' Lacking run rights, the method returns with no form and no message.
             If .IsRun = False Then Exit Sub
-            With New QC_frmErrorLevel
+            With New QC_frmQCMode
                 .MenuAllow = objMenuAllow
                 If .ShowDialog = DialogResult.OK Then
                     ' Reloads only if an entry was created; the returned entry is selected either

@@ -97,7 +97,7 @@ Public Class QC_cmbStandard
             .AllowLoad()
             ' Without run rights the method exits without any message.
             If .IsRun = False Then Exit Sub
-            With New QC_frmErrorLevel
+            With New QC_frmStandard
                 .MenuAllow = objMenuAllow
                 If .ShowDialog = DialogResult.OK Then
                     ' The list reloads only when something was added, yet the returned entry is
