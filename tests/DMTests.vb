@@ -363,6 +363,23 @@ Public Class DMTests
         screen.Close()
     End Sub
 
+    ' DM39 whose saved layout has no columns opens, and its grid takes the columns of the data.
+    <Fact>
+    Public Sub DueDebtWithoutSavedColumnsShowsTheDatasColumns()
+        Exec("UPDATE AP_tblGridColu SET GridID = 'DM39T7' WHERE GridID = 'DM39'")
+        JS_dtGridColu = Nothing
+        Try
+            Dim screen As Form = Nothing
+            Assert.Null(Session.Thrown(Sub() screen = Session.Open("DM39")))
+            Session.Press(screen, "btnGrid")
+            Assert.NotNull(Session.Find(Of GridView)(screen, "dgbGrid").Columns("DueDate"))
+            screen.Close()
+        Finally
+            Exec("UPDATE AP_tblGridColu SET GridID = 'DM39' WHERE GridID = 'DM39T7'")
+            JS_dtGridColu = Nothing
+        End Try
+    End Sub
+
     ' A double-click on a report row's cell, as the user does.
     Private Shared Sub DoubleClick(view As GridView, row As Integer, column As String)
         GetType(GridView).GetMethod("OnRowCellClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(view,

@@ -39,6 +39,21 @@ Public Class LibsTests
         Assert.Same(grid.Bands(0), CType(grid.VisibleColumns(0), DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn).OwnerBand)
     End Sub
 
+    ' A layout of one band row puts every column of the item list under that band, the selection column first.
+    <Fact>
+    Public Sub GridLayout_OneBandRowHoldsAllTheColumns()
+        Exec("INSERT INTO AP_tblGridBand (GridID, BandCaption1, BandIndex) VALUES ('CLI', 'Hàng hóa', 1)")
+        JS_dtGridColu = Nothing
+        Try
+            Dim grid = Session.Find(Of DevExpress.XtraGrid.Views.BandedGrid.BandedGridView)(Session.Open("CLI"), "dgbList")
+            Assert.Equal("ColumnSelection", grid.VisibleColumns(0).FieldName)
+            Assert.Same(grid.Bands(0), CType(grid.Columns("ItemName1"), DevExpress.XtraGrid.Views.BandedGrid.BandedGridColumn).OwnerBand)
+        Finally
+            Exec("DELETE FROM AP_tblGridBand WHERE GridID = 'CLI'")
+            JS_dtGridColu = Nothing
+        End Try
+    End Sub
+
     <Fact>
     Public Sub ActionBar_ButtonsFollowTheFormsStatusAndTheUsersRights()
         Session.UserAdd("TLIBS2", "p", False)

@@ -213,10 +213,9 @@ Public Class JS_BandLayout
             ' columns.
             .Tag = CByte(row("IsForce")).ToString()
             .FilterMode = ColumnFilterMode.Value
-            ' Band placement applies only with two or more bands. Fixed columns go to band 0,
-            ' ColBand 0 goes to band 1, and an index past the end goes to the last band. For
-            ' example, with 3 bands ColBand 5 lands in band 2. With a single band OwnerBand is
-            ' left unset.
+            ' With two or more bands, fixed columns go to band 0, ColBand 0 goes to band 1, and an
+            ' index past the end goes to the last band. For example, with 3 bands ColBand 5 lands
+            ' in band 2. With a single band every column goes to it.
             If BandGrid.Bands.Count >= 2 Then
                 If row("IsFixed") Then
                     .OwnerBand = BandGrid.Bands(0)
@@ -231,6 +230,8 @@ Public Class JS_BandLayout
                         End If
                     End If
                 End If
+            Else
+                .OwnerBand = BandGrid.Bands(0)
             End If
             If row("IsMerge") Then                                  'Merge
                 .OptionsColumn.AllowMerge = DefaultBoolean.True

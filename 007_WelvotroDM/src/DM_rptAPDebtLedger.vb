@@ -28,6 +28,7 @@ Public Class DM_rptAPDebtLedger
             .OptionsBehavior.AutoPopulateColumns = IIf(.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid1.Columns.Count <= 0 Then Exit Sub
 
         ' Grid1 runs from Me_Load before any DataSource is set, so these column names must already
         ' exist in the saved layout.

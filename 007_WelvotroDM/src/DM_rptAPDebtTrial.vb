@@ -27,6 +27,7 @@ Public Class DM_rptAPDebtTrial
       .OptionsBehavior.AutoPopulateColumns = IIf(.Columns.Count <= 0, True, False)
       .OptionsBehavior.ReadOnly = True
     End With
+    If dgbGrid.Columns.Count <= 0 Then Exit Sub
 
     Dim oBand_01 As New JS_HeaderBand
     With oBand_01

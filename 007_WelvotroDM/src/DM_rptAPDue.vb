@@ -24,11 +24,11 @@ Public Class DM_rptAPDue
         '-
         With dgbGrid
             ' Columns are generated from the data only when the saved layout supplied none. The
-            ' bands below look up columns by name, so those names must exist before the bands are
-            ' built.
+            ' bands below look up columns by name, so they are built only from saved columns.
             .OptionsBehavior.AutoPopulateColumns = IIf(dgbGrid.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
 
         '-
         Dim gridBand1 As Libs.JS_HeaderBand = New Libs.JS_HeaderBand

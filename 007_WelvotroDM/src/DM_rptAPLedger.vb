@@ -20,6 +20,7 @@ Public Class DM_rptAPLedger
       .OptionsBehavior.AutoPopulateColumns = IIf(dgbGrid.Columns.Count <= 0, True, False)
       .OptionsBehavior.ReadOnly = True
     End With
+    If dgbGrid.Columns.Count <= 0 Then Exit Sub
 
     ' Each name gets its own New instance.
     Dim _JS_HeaderBand1, _JS_HeaderBand2, _JS_HeaderBand4 As New JS_HeaderBand

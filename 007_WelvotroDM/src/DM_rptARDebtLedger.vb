@@ -24,6 +24,7 @@ Public Class DM_rptARDebtLedger
             .OptionsBehavior.AutoPopulateColumns = IIf(.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid1.Columns.Count <= 0 Then Exit Sub
         'Gộp bang theo loại
         'Gộp nhóm
         Dim JS_bandDoc As New JS_HeaderBand

@@ -23,6 +23,7 @@ Public Class DM_rptARDebtTrial
             .OptionsBehavior.AutoPopulateColumns = IIf(.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
         '---- band ----
         Dim dgbDebA As New JS_HeaderBand : With dgbDebA
             .Caption = "Số dư đầu kỳ"

@@ -19,6 +19,7 @@ Public Class DM_rptARDue
             .OptionsBehavior.AutoPopulateColumns = IIf(.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If Me.dgbGrid.Columns.Count <= 0 Then Exit Sub
         'Thanh toán
         Dim bndH_Player As New JS_HeaderBand() With {.Caption = "Hạn thanh toán", .VisibleIndex = 2}
         ' Bands take columns by field name, so these names must match the columns the grid has

@@ -31,6 +31,7 @@ Public Class DM_rptARLedger
             .AutoPopulateColumns = IIf(dgbGrid.Columns.Count <= 0, True, False)
             .ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
 
         'Band 2 Tien hach toan
         Dim dgbBase As New JS_HeaderBand

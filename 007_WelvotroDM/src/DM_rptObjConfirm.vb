@@ -36,6 +36,7 @@ Public Class DM_rptObjConfirm
             .OptionsBehavior.AutoPopulateColumns = IIf(dgbGrid.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
         'Tính toán
         Dim _Band As New JS_HeaderBand
         With _Band

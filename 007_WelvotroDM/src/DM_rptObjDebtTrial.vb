@@ -91,6 +91,7 @@ Public Class DM_rptObjDebtTrial
         ' columns up by name, so those names must exist.
         vBand.OptionsBehavior.AutoPopulateColumns = IIf(vBand.Columns.Count <= 0, True, False)
         vBand.OptionsBehavior.ReadOnly = True
+        If vBand.Columns.Count <= 0 Then Exit Sub
 
         Dim band1 As New JS_HeaderBand
         With band1

@@ -18,12 +18,13 @@ Public Class DM_rptObjLedger
             .OptionsBehavior.AutoPopulateColumns = IIf(dgbGrid.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
 
         Dim oBand1 As New JS_HeaderBand
         With oBand1
             .Caption = "Tiền hạch toán (VND)"
             .VisibleIndex = 2
-            ' These bands look columns up by field name, so the layout or the data must supply
+            ' These bands look columns up by field name, so the saved layout must supply
             ' these names.
             .Columns.Add(dgbGrid.Columns("BaseDeb"))
             .Columns.Add(dgbGrid.Columns("BaseCrd"))

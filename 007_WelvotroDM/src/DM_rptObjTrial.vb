@@ -23,6 +23,7 @@ Public Class DM_rptObjTrial
             .OptionsBehavior.AutoPopulateColumns = IIf(.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
         Dim nStartDA As New JS_HeaderBand
         With nStartDA
             .Caption = "Đầu kỳ"
