@@ -93,8 +93,8 @@ Public Class SM_rpt59Analysis
             .OptionText = AP_Branch1.TextSelected + AP_ObjListed1.TextSelected + AP_StoreListed1.TextSelected + AP_ItemGrpListed1.TextSelected + AP_ItemListed1.TextSelected + AP_ColorListed1.TextSelected + AP_SizeListed1.TextSelected + AP_Staff1.TextSelected
         End With
 
-        ' All three outputs run the procedure first. A False result leaves the screen unchanged
-        ' with no message.
+        ' All three outputs run the procedure first. A False result, its error already shown,
+        ' leaves the screen unchanged.
         If RunSP() = False Then Exit Sub
         Select Case iReturn
             Case 2
