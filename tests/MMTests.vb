@@ -277,6 +277,27 @@ Public Class MMTests
         Assert.True(CBool(grid.GetRowCellValue(row(), "Track02")))
     End Sub
 
+    ' MM80's flyout screen: a step ticked after a grid load and a print is saved, the print leaving the grid's table in place.
+    <Fact>
+    Public Sub OrderTrackFlyout_SavesATickMadeAfterAPrint()
+        Items()
+        Exec("DELETE FROM MM_tblOrderFtrack WHERE RowID = 'T38F6'")
+        Exec("REPLACE INTO MM_tblOrder (MRowID, OrderID, OrderDate, TransID) VALUES ('T38O6', 'T38O-6', CURDATE(), 'MO')")
+        Exec("REPLACE INTO MM_tblOrderF (RowID, MRowID, FItemID, QtyUM1) VALUES ('T38F6', 'T38O6', '" & Product & "', 20)")
+        Dim menu = CType(Session.Open("MM80"), JS_Form)
+        Dim screen As New MM.MM_frmOrderFtrack_ With {.MenuAllow = menu.MenuAllow, .MdiParent = menu.MdiParent}
+        screen.Show()
+        Dim group = Session.Find(Of DevExpress.XtraEditors.GroupControl)(screen, "grpLeft")
+        group.PerformCustomButtonClick(group.CustomHeaderButtons(0))
+        Session.Press(Session.Find(Of Control)(screen, "JS_PrintBar1"), "btnGrid")
+        Session.Press(Session.Find(Of Control)(screen, "JS_ActionBar1"), "btnPrint")
+        Session.Press(screen, "btnEdit")
+        Dim grid = Session.Find(Of GridView)(screen, "dgvDetail")
+        grid.SetRowCellValue(Enumerable.Range(0, grid.RowCount).Single(Function(i) CStr(grid.GetRowCellValue(i, "OrderID")) = "T38O-6"), "Track02", True)
+        Session.Press(screen, "btnSave")
+        Assert.Equal({"False|True"}, Rows("SELECT Track01, Track02 FROM MM_tblOrderFtrack WHERE RowID = 'T38F6'"))
+    End Sub
+
     ' A version copied to another colour takes its header and lines under a new key; its material of the version's own colour takes
     ' the new colour, and the level of each item follows the norms that take it (a material 1, a material of that material 2).
     <Fact>

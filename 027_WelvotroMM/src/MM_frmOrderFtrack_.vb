@@ -95,7 +95,11 @@ Public Class MM_frmOrderFtrack_
             .OptionText = AP_Branch1.TextSelected + AP_ObjListed1.TextSelected + AP_MOListed1.TextSelected + AP_StageList1.TextSelected + AP_ItemListed1.TextSelected
         End With
         ' If the load fails, the grid and the action bar keep their previous data.
-        If Not RunSP() Then Exit Sub
+        Dim _KeepData As DataTable = ListData
+        If Not RunSP() Then
+            ListData = _KeepData
+            Exit Sub
+        End If
         Select Case _iReturn
             Case 2
                 ' The grid and the action bar share one table, so grid edits are what FeeSave
@@ -106,12 +110,13 @@ Public Class MM_frmOrderFtrack_
                 ' _ParaFR is the backing field of ParaFR, so the report gets the parameters set
                 ' above.
                 Call MenuFR.ReportShow(_ParaFR)
+                ListData = _KeepData
         End Select
     End Sub
 
     Private Function RunSP() As Boolean
         Dim _bReturn As Boolean = False
-        ' Any error is caught here and only comes back as False, with ListData left unchanged.
+        ' Any error is caught here and only comes back as False; Print then puts back the table it had.
         Try
             With JS_SVR
                 .SqlCmdType = CommandType.StoredProcedure
