@@ -647,6 +647,16 @@ Public Class MMTests
         End Try
     End Sub
 
+    ' MM67's print takes the item typed in its item box as its option text.
+    <Fact>
+    Public Sub MaterialPlan_PrintTakesTheItemAsItsOptionText()
+        Dim screen = Session.Open("MM67")
+        Session.Enter(Session.Find(Of Control)(screen, "AP_ItemListed1"), "txtID", Material)
+        Session.Press(screen, "btnPrint")
+        Dim preview = screen.MdiParent.MdiChildren.OfType(Of Welvotro.FR.FR_frmMaster).Last()
+        Assert.Contains(Material, CStr(Session.Find(Of Welvotro.FR.FR_clsPrint)(preview, "PrintFR").Report.GetParameterValue("OptionText")))
+    End Sub
+
     ' MN's tools: the material page's Tool button shows them, and the tree's approval approves every version of the product.
     <Fact>
     Public Sub Norm_ToolsApproveEveryVersionOfTheProduct()

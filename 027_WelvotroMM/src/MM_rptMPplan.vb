@@ -69,9 +69,8 @@ Public Class MM_rptMPplan
             ' pivot pass False.
             .IsReturn = _iReturn = 2
             .CanPrt = MenuAllow.IsPrt
-            ' Inside the With block, this compares OptionText with the joined selection texts. It
-            ' does not assign OptionText. The Boolean result goes through CByte.
-            .iData = CByte(.OptionText = AP_ItemGrp.TextSelected & AP_ItemListed1.TextSelected & AP_ColorListed1.TextSelected & AP_SizeListed1.TextSelected)
+            .iData = 1
+            .OptionText = AP_ItemGrp.TextSelected & AP_ItemListed1.TextSelected & AP_ColorListed1.TextSelected & AP_SizeListed1.TextSelected
         End With
         ' A fresh table is used so a failed run leaves no earlier result in DataList.
         DataList = New DataTable
