@@ -630,4 +630,27 @@ Public Class FATests
         Assert.Contains(number & " TFANCC 2200000.0000", Enumerable.Range(0, grid.RowCount).Select(Function(i) String.Join(" ", {"RefID", "ObjectID", "BaseCrdC"}.Select(Function(c) grid.GetRowCellValue(i, c).ToString()))))
         report.Close()
     End Sub
+
+    ' A report whose saved layout has no columns opens, and its grid takes the columns of the data.
+    <Theory>
+    <InlineData("FA51")>
+    <InlineData("FA52")>
+    <InlineData("FA53")>
+    <InlineData("FA54")>
+    <InlineData("FA55")>
+    <InlineData("FA71")>
+    Public Sub Reports_WithoutSavedColumnsShowTheDatasColumns(code As String)
+        Query("UPDATE AP_tblGridColu SET GridID = '" & code & "TFA' WHERE GridID = '" & code & "'")
+        JS_GridInfoLoad()
+        Try
+            Dim screen As Form = Nothing
+            Assert.Null(Session.Thrown(Sub() screen = Session.Open(code)))
+            Session.Press(screen, "btnGrid")
+            Assert.True(Session.Find(Of GridView)(screen, "dgbGrid").Columns.Count > 0)
+            screen.Close()
+        Finally
+            Query("UPDATE AP_tblGridColu SET GridID = '" & code & "' WHERE GridID = '" & code & "TFA'")
+            JS_GridInfoLoad()
+        End Try
+    End Sub
 End Class

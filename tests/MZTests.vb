@@ -466,4 +466,30 @@ Public Class MZTests
         Assert.Equal({"Kỳ: 2026/07", Product & " Áo thử   CAI 10 5 2 17", "Kỳ: 2026/08", Product & " Áo thử   CAI 20 5 2 27"},
                      shown.Where(Function(t) t.StartsWith("Kỳ: ") OrElse t.StartsWith(Product)).Select(Function(t) If(t.StartsWith(Product), t, t.Substring(0, 11))))
     End Sub
+
+    ' A report whose saved layout has no columns opens, and its grid takes the columns of the data.
+    <Theory>
+    <InlineData("MZ51")>
+    <InlineData("MZ52")>
+    <InlineData("MZ53")>
+    <InlineData("MZ54")>
+    <InlineData("MZ56")>
+    <InlineData("MZ57")>
+    <InlineData("MZ59")>
+    <InlineData("MZ61")>
+    <InlineData("MZ62")>
+    Public Sub Reports_WithoutSavedColumnsShowTheDatasColumns(code As String)
+        Exec("UPDATE AP_tblGridColu SET GridID = '" & code & "T9Z' WHERE GridID = '" & code & "'")
+        JS_dtGridColu = Nothing
+        Try
+            Dim screen As Form = Nothing
+            Assert.Null(Session.Thrown(Sub() screen = Session.Open(code)))
+            Session.Press(screen, "btnGrid")
+            Assert.True(Session.Find(Of GridView)(screen, "dgbGrid").Columns.Count > 0)
+            screen.Close()
+        Finally
+            Exec("UPDATE AP_tblGridColu SET GridID = '" & code & "' WHERE GridID = '" & code & "T9Z'")
+            JS_dtGridColu = Nothing
+        End Try
+    End Sub
 End Class

@@ -26,6 +26,7 @@ Public Class MZ_rptCosting
             .OptionsBehavior.AutoPopulateColumns = IIf(dgbGrid.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
         Dim _bandSale As New JS_HeaderBand
         With _bandSale
             .Caption = "Chi tiết chi phí"

@@ -28,6 +28,7 @@ Public Class MZ_rptItemM
             .OptionsBehavior.AutoPopulateColumns = IIf(dgbGrid.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
 
         'Gộp nhóm header
         Dim bandHeader1 As New JS_HeaderBand

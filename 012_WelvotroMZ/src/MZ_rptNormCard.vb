@@ -22,6 +22,7 @@ Public Class MZ_rptNormCard
         ' Columns are created from the data only when the saved layout defined none.
         dgbGrid.OptionsBehavior.AutoPopulateColumns = IIf(dgbGrid.Columns.Count <= 0, True, False)
         dgbGrid.OptionsBehavior.ReadOnly = True
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
         ' This band expects columns QtyUM1, QtyUM2 and CostAmt, and bands 0 and 1, to exist after
         ' the layout is applied.
         Dim objband1 As JS_HeaderBand = New JS_HeaderBand

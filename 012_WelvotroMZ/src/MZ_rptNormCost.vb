@@ -20,6 +20,7 @@ Public Class MZ_rptNormCost
             .OptionsBehavior.AutoPopulateColumns = IIf(.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
 
         Dim headerBand As New JS_HeaderBand
         With headerBand

@@ -27,6 +27,7 @@ Public Class MZ_rptNormReal
             .OptionsBehavior.AutoPopulateColumns = IIf(.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
         ' group band
         Dim dgbBand1 As New JS_HeaderBand, dgbBand2 As New JS_HeaderBand, dgbBand3 As New JS_HeaderBand
 

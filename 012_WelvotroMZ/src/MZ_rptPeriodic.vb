@@ -40,6 +40,7 @@ Public Class MZ_rptPeriodic
             .OptionsBehavior.AutoPopulateColumns = IIf(.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
 
         Dim bandUC1 As New JS_HeaderBand
         With bandUC1

@@ -20,6 +20,7 @@ Public Class MZ_rptRealCard
             .OptionsBehavior.AutoPopulateColumns = IIf(dgbGrid.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
 
         Dim gbdSLGT As New Libs.JS_HeaderBand
         With gbdSLGT

@@ -17,6 +17,7 @@ Public Class MZ_rptRealCost
             .OptionsBehavior.AutoPopulateColumns = IIf(dgbGrid.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
 
         Dim CostBand As New JS_HeaderBand
         With CostBand

@@ -18,12 +18,12 @@ Public Class MZ_rptUnfinished
             .OptionsBehavior.AutoPopulateColumns = IIf(.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
         Dim oGB As New JS_HeaderBand
         With oGB
             .Caption = "Số lượng"
             .VisibleIndex = 2
-            ' Columns are looked up by name, so these names must match columns from the layout or
-            ' from the result of MZ_rptUnfinished.
+            ' Columns are looked up by name, so these names must match columns of the saved layout.
             .Columns.Add(dgbGrid.Columns("UMName1"))
             .Columns.Add(dgbGrid.Columns("QtyUMA"))
             .Columns.Add(dgbGrid.Columns("QtyUMB"))

@@ -26,6 +26,7 @@ Public Class FA_rptCardLedger : Inherits JS_Form
             .OptionsBehavior.AutoPopulateColumns = IIf(.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
 
         _Band1 = New JS_HeaderBand
         With _Band1

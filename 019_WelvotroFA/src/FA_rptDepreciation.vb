@@ -19,6 +19,7 @@ Public Class FA_rptDepreciation
             .OptionsBehavior.ReadOnly = True
 
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
         '
         Dim vBand1 As New Libs.JS_HeaderBand
         With vBand1

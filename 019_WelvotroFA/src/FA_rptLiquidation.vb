@@ -29,6 +29,7 @@ Public Class FA_rptLiquidation
             .OptionsBehavior.AutoPopulateColumns = IIf(.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
 
         Dim Band1 As New JS_HeaderBand With {
             .Caption = "Giá trị",

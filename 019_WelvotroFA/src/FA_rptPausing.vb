@@ -36,14 +36,15 @@ Public Class FA_rptPausing
             .OptionsBehavior.AutoPopulateColumns = IIf(.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If Me.dgbGrid.Columns.Count <= 0 Then Exit Sub
         '
         '***初始化列 PeriodID1, PeriodID2
         Dim _bndReport1 As JS_HeaderBand = New JS_HeaderBand
         With _bndReport1
             .Caption = "Ngưng khấu hao"
             .VisibleIndex = 2
-            ' The band takes these columns from the layout or auto-populated set, so PeriodID1,
-            ' PeriodID2 and Remark1 must exist there.
+            ' The band takes these columns from the saved layout, so PeriodID1, PeriodID2 and
+            ' Remark1 must exist there.
             .Columns.Add(Me.dgbGrid.Columns("PeriodID1"))
             .Columns.Add(Me.dgbGrid.Columns("PeriodID2"))
         End With

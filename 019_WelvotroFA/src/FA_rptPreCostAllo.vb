@@ -33,6 +33,7 @@ Public Class FA_rptPreCostAllo
             .OptionsBehavior.ReadOnly = True
 
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
 
         Dim _BandA As New JS_HeaderBand
         With _BandA

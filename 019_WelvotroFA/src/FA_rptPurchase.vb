@@ -23,6 +23,7 @@ Public Class FA_rptPurchase
             .OptionsBehavior.AutoPopulateColumns = IIf(.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
         Dim xBand1 As New JS_HeaderBand
         With xBand1
             .Caption = "Giá trị tài sản"
