@@ -363,19 +363,33 @@ Public Class DMTests
         screen.Close()
     End Sub
 
-    ' DM39 whose saved layout has no columns opens, and its grid takes the columns of the data.
-    <Fact>
-    Public Sub DueDebtWithoutSavedColumnsShowsTheDatasColumns()
-        Exec("UPDATE AP_tblGridColu SET GridID = 'DM39T7' WHERE GridID = 'DM39'")
+    ' A report whose saved layout (its grid's, under the code or the one it shares) has no columns opens, and its grid takes
+    ' the columns of the data.
+    <Theory>
+    <InlineData("DM12", "DM121", "dgbGrid1")>
+    <InlineData("DM13")>
+    <InlineData("DM16")>
+    <InlineData("DM19")>
+    <InlineData("DM32", "DM321", "dgbGrid1")>
+    <InlineData("DM33", "DM13")>
+    <InlineData("DM36")>
+    <InlineData("DM39")>
+    <InlineData("DM71")>
+    <InlineData("DM72")>
+    <InlineData("DM73", "DM13")>
+    <InlineData("DM77")>
+    Public Sub Reports_WithoutSavedColumnsShowTheDatasColumns(code As String, Optional layout As String = Nothing, Optional grid As String = "dgbGrid")
+        layout = If(layout, code)
+        Exec("UPDATE AP_tblGridColu SET GridID = '" & layout & "T7' WHERE GridID = '" & layout & "'")
         JS_dtGridColu = Nothing
         Try
             Dim screen As Form = Nothing
-            Assert.Null(Session.Thrown(Sub() screen = Session.Open("DM39")))
+            Assert.Null(Session.Thrown(Sub() screen = Session.Open(code)))
             Session.Press(screen, "btnGrid")
-            Assert.NotNull(Session.Find(Of GridView)(screen, "dgbGrid").Columns("DueDate"))
+            Assert.True(Session.Find(Of GridView)(screen, grid).Columns.Count > 0)
             screen.Close()
         Finally
-            Exec("UPDATE AP_tblGridColu SET GridID = 'DM39' WHERE GridID = 'DM39T7'")
+            Exec("UPDATE AP_tblGridColu SET GridID = '" & layout & "' WHERE GridID = '" & layout & "T7'")
             JS_dtGridColu = Nothing
         End Try
     End Sub
