@@ -895,4 +895,33 @@ Public Class GATests
         Assert.Equal({"TGX-SI 990", "TGX-SV 55"}, Rows("SELECT CONCAT(l.RefID, ' ', CAST(SUM(d.Debit - d.Credit) AS SIGNED)) FROM DM_tblDebtList l JOIN GA_tblEntryDetail d ON d.DebtID = l.DebtID " &
                                                       "WHERE l.DebtObjID = '" & Obj & "' GROUP BY l.RefID ORDER BY l.RefID"))
     End Sub
+
+    ' A report whose saved layout has no columns opens, and its grid takes the columns of the data (GA12's and GA15's layouts
+    ' are kept an option each: GA121, GA151, ...).
+    <Theory>
+    <InlineData("GA11", "BaseDebC")>
+    <InlineData("GA12", "BaseDeb")>
+    <InlineData("GA15", "BaseDeb")>
+    <InlineData("GA22", "Amount")>
+    <InlineData("GA33", "CostAmt")>
+    <InlineData("GA34", "BaseAmtVatPI")>
+    <InlineData("GA35", "BaseAmtVatOF")>
+    <InlineData("GA36", "BaseAmtVatSI")>
+    <InlineData("GA37", "BaseAmtVat")>
+    <InlineData("GA38", "DebtBalV")>
+    <InlineData("GA40", "InvNo")>
+    Public Sub Reports_WithoutSavedColumnsShowTheDatasColumns(code As String, column As String)
+        Exec("UPDATE AP_tblGridColu SET GridID = CONCAT('T', GridID) WHERE GridID LIKE '" & code & "%'")
+        JS_Funs.JS_GridInfoLoad()
+        Try
+            Dim screen As Form = Nothing
+            Assert.Null(Session.Thrown(Sub() screen = Session.Open(code)))
+            Session.Press(screen, "btnGrid")
+            Assert.NotNull(Session.Find(Of GridView)(screen, "dgbGrid").Columns(column))
+            screen.Close()
+        Finally
+            Exec("UPDATE AP_tblGridColu SET GridID = SUBSTRING(GridID, 2) WHERE GridID LIKE 'T" & code & "%'")
+            JS_Funs.JS_GridInfoLoad()
+        End Try
+    End Sub
 End Class

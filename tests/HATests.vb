@@ -396,4 +396,25 @@ Public Class HATests
         Assert.Contains(expected, String.Join(" ", Session.Printed(preview)))
         preview.Close()
     End Sub
+
+    ' A report whose saved layout has no columns opens, and its grid takes the columns of the data: HA51 lays out under HT61,
+    ' HA73 and HA74 are HS's bank and cash payment sheets.
+    <Theory>
+    <InlineData("HA51", "HT61", "WorkHour1")>
+    <InlineData("HA73", "HA73", "BankNo")>
+    <InlineData("HA74", "HA74", "SexName1")>
+    Public Sub Reports_WithoutSavedColumnsShowTheDatasColumns(code As String, grid As String, column As String)
+        Exec("UPDATE AP_tblGridColu SET GridID = CONCAT('T', GridID) WHERE GridID LIKE '" & grid & "%'")
+        JS_Funs.JS_GridInfoLoad()
+        Try
+            Dim screen As Form = Nothing
+            Assert.Null(Session.Thrown(Sub() screen = Session.Open(code)))
+            Session.Press(screen, "btnGrid")
+            Assert.NotNull(Session.Find(Of GridView)(screen, "dgbGrid").Columns(column))
+            screen.Close()
+        Finally
+            Exec("UPDATE AP_tblGridColu SET GridID = SUBSTRING(GridID, 2) WHERE GridID LIKE 'T" & grid & "%'")
+            JS_Funs.JS_GridInfoLoad()
+        End Try
+    End Sub
 End Class

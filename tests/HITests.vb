@@ -264,4 +264,22 @@ Public Class HITests
         Assert.Equal("Huyện thử", wards.Select("WardsID = 'THW'").Single()("DistrictName"))
         Assert.Empty(wards.Select("WardsID = 'THWX'"))
     End Sub
+
+    ' A report whose saved layout has no columns opens, and its grid takes the columns of the data.
+    <Theory>
+    <InlineData("HI43", "TaxNo")>
+    Public Sub PitFamily_WithoutSavedColumnsShowsTheDatasColumns(code As String, column As String)
+        Exec("UPDATE AP_tblGridColu SET GridID = CONCAT('T', GridID) WHERE GridID LIKE '" & code & "%'")
+        JS_Funs.JS_GridInfoLoad()
+        Try
+            Dim screen As Form = Nothing
+            Assert.Null(Session.Thrown(Sub() screen = Session.Open(code)))
+            Session.Press(screen, "btnGrid")
+            Assert.NotNull(Session.Find(Of GridView)(screen, "dgbGrid").Columns(column))
+            screen.Close()
+        Finally
+            Exec("UPDATE AP_tblGridColu SET GridID = SUBSTRING(GridID, 2) WHERE GridID LIKE 'T" & code & "%'")
+            JS_Funs.JS_GridInfoLoad()
+        End Try
+    End Sub
 End Class

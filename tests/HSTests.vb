@@ -593,4 +593,34 @@ Public Class HSTests
         Assert.Contains(lines, Function(l) l.Split(" "c).Contains(emp) AndAlso
                             l.Split(" "c).Any(Function(t) Decimal.TryParse(t.Replace(",", ""), Globalization.NumberStyles.Number, Globalization.CultureInfo.InvariantCulture, d) AndAlso d = amount))
     End Sub
+
+    ' A report whose saved layout has no columns opens, and its grid takes the columns of the data.
+    <Theory>
+    <InlineData("HS31", "SalaryAmt")>
+    <InlineData("HS32", "SalaryAmt")>
+    <InlineData("HS33", "SalaryAmt")>
+    <InlineData("HS34", "SalaryAmt")>
+    <InlineData("HS35", "SalaryAmt")>
+    <InlineData("HS36", "SalaryBasic")>
+    <InlineData("HS37", "PayAmtT")>
+    <InlineData("HS40", "DebtAmt")>
+    <InlineData("HS41", "AllowanceAmt")>
+    <InlineData("HS82", "ObjectName1")>
+    <InlineData("HS87", "SalaryExp")>
+    <InlineData("HS88", "SalaryAmt")>
+    <InlineData("HS89", "SalaryAmt1")>
+    Public Sub Reports_WithoutSavedColumnsShowTheDatasColumns(code As String, column As String)
+        Exec("UPDATE AP_tblGridColu SET GridID = CONCAT('T', GridID) WHERE GridID LIKE '" & code & "%'")
+        JS_Funs.JS_GridInfoLoad()
+        Try
+            Dim screen As Form = Nothing
+            Assert.Null(Session.Thrown(Sub() screen = Session.Open(code)))
+            Session.Press(screen, "btnGrid")
+            Assert.NotNull(Session.Find(Of GridView)(screen, "dgbGrid").Columns(column))
+            screen.Close()
+        Finally
+            Exec("UPDATE AP_tblGridColu SET GridID = SUBSTRING(GridID, 2) WHERE GridID LIKE 'T" & code & "%'")
+            JS_Funs.JS_GridInfoLoad()
+        End Try
+    End Sub
 End Class

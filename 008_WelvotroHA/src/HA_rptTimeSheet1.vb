@@ -33,6 +33,7 @@ Public Class HA_rptTimeSheet1
             .OptionsBehavior.AutoPopulateColumns = IIf(.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
         '---
         Dim Band1 As New JS_HeaderBand
         With Band1

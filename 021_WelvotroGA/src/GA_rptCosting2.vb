@@ -21,8 +21,9 @@ Public Class GA_rptCosting2
 
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
 
-        ' The bands look up columns by field name, so the procedure's result must use these names.
+        ' The bands look up columns by field name, so the saved layout must use these names.
         Dim jsbd0 As Welvotro.Libs.JS_HeaderBand = New JS_HeaderBand
         With jsbd0
             .Caption = "Trung tâm chi phí"

@@ -37,6 +37,7 @@ Public Class GA_rptInvInPay : Inherits JS_Form
             .OptionsBehavior.AutoPopulateColumns = IIf(.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
 
         Dim _bHeader1 As New JS_HeaderBand
         With _bHeader1

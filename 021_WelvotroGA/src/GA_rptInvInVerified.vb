@@ -25,6 +25,7 @@ Public Class GA_rptInvInVerified
             .OptionsBehavior.AutoPopulateColumns = IIf(dgbGrid.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
         'tạo group tay
         'Thông tin hóa đơn
         Dim band2 As New JS_HeaderBand

@@ -35,6 +35,7 @@ Public Class GA_rptInvInt
             .OptionsBehavior.AutoPopulateColumns = IIf(.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
 
         Dim cTrans As New JS_HeaderBand
         With cTrans
@@ -226,7 +227,7 @@ Public Class GA_rptInvInt
 
         Grid()
 
-        ' Handlers are attached after Grid() has built the bands, so a click cannot reach an
+        ' Handlers are attached after Grid() has laid out the grid, so a click cannot reach an
         ' unconfigured grid.
         AddHandler JS_PrintBar1.ClickPrint, AddressOf ClickPrint
         AddHandler JS_PrintBar1.ClickGrid, AddressOf ClickGrid

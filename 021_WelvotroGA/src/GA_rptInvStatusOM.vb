@@ -54,6 +54,7 @@ Public Class GA_rptInvStatusOM
             .OptionsBehavior.AutoPopulateColumns = CBool(IIf(dgbGrid.Columns.Count <= 0, True, False))
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
 
         ' The bands pick columns by field name, so each name below must exist in the view when
         ' Grid runs.

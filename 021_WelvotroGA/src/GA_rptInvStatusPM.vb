@@ -22,11 +22,11 @@ Public Class GA_rptInvStatusPM
         '
         With dgbGrid
             ' Columns come from the data only when the saved layout defined none. The bands below
-            ' look columns up by field name, so whichever source supplies them must use these
-            ' names.
+            ' look columns up by field name, so they are built only from saved columns.
             .OptionsBehavior.AutoPopulateColumns = IIf(.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
         '
         Dim grFrom = New JS_HeaderBand() With {
             .Caption = "Phiếu mua hàng",

@@ -31,6 +31,7 @@ Public Class GA_rptInvStatusSM
             .OptionsBehavior.AutoPopulateColumns = IIf(dgbGrid.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
 
         Dim objBand1 As New JS_HeaderBand
         With objBand1

@@ -18,8 +18,10 @@ Public Class GA_rptJournal
         Layout.Layout()
 
         ' Option 2 pairs each debit column with its credit column under one band per dimension.
-        ' Any other value gets the amount and currency layout.
-        If ParaFR.iReport = 2 Then
+        ' Any other value gets the amount and currency layout. The bands take columns by name, so
+        ' a saved layout with no columns gets none.
+        If dgbGrid.Columns.Count <= 0 Then
+        ElseIf ParaFR.iReport = 2 Then
             Dim Band01 As New JS_HeaderBand : Dim Band02 As New JS_HeaderBand
             Dim Band03 As New JS_HeaderBand : Dim Band04 As New JS_HeaderBand
             Dim Band05 As New JS_HeaderBand : Dim Band06 As New JS_HeaderBand

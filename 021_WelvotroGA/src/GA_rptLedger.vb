@@ -32,12 +32,13 @@ Public Class GA_rptLedger
             .Layout()
         End With
         With dgbGrid
-            ' Columns are auto-created only when the saved layout gave none. Either way, the
-            ' column names used below must exist: BaseDeb and OrglID for layout 1, DebBase and
-            ' OffAcctID otherwise.
+            ' Columns are auto-created only when the saved layout gave none. The bands below are
+            ' built only from saved columns, which must hold BaseDeb and OrglID for layout 1,
+            ' DebBase and OffAcctID otherwise.
             .OptionsBehavior.AutoPopulateColumns = IIf(.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
         If _GridReport = 1 Then
             Dim _B1 As New JS_HeaderBand
             With _B1

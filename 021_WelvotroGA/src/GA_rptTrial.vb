@@ -23,6 +23,7 @@ Public Class GA_rptTrial
             .OptionsBehavior.AutoPopulateColumns = IIf(.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If Me.dgbGrid.Columns.Count <= 0 Then Exit Sub
 
         ' The bands below look up columns by field name, so BaseDebA through BaseCrdC must already
         ' exist in the grid at this point.

@@ -15,6 +15,7 @@ Public Class HI_rptPitFamily
             .OptionsBehavior.AutoPopulateColumns = IIf(.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
 
         Dim bandFamily As New JS_HeaderBand
         With bandFamily

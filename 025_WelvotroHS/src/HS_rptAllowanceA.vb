@@ -35,6 +35,7 @@ Public Class HS_rptAllowanceA
             .OptionsBehavior.AutoPopulateColumns = CBool(IIf(dgbGrid.Columns.Count <= 0, True, False))
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
 
         row = New JS_HeaderBand()
         With row

@@ -23,12 +23,13 @@ Public Class HS_rptAnalysisCost
             .OptionsBehavior.AutoPopulateColumns = IIf(.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
 
         'Tạo header 1.1
         Dim Hd11 As New JS_HeaderBand With {
                                             .Caption = "Chi phí lương khác",
                                             .VisibleIndex = 2}
-        ' These names must match the result columns, since bands are built by column name.
+        ' These names must match the saved layout's columns, since bands are built by column name.
         Hd11.Columns.Add(dgbGrid.Columns("AllowanceAmt"))
         Hd11.Columns.Add(dgbGrid.Columns("BonusAmt"))
         Hd11.Columns.Add(dgbGrid.Columns("ExpSalaAmt"))
@@ -58,6 +59,8 @@ Public Class HS_rptAnalysisCost
         dgbGrid.BestFitColumns()
     End Sub
     Private Sub ColHide()
+        ' With no saved columns the grid takes the data's columns as they come: none to hide by name.
+        If dgbGrid.OptionsBehavior.AutoPopulateColumns Then Exit Sub
         ' Option 1 is employee detail and shows EmpID, EmpName and AvgEmp; option 2 is department
         ' summary and shows iEmp instead.
         dgbGrid.Columns("iEmp").Visible = AP_Option21.Value = 2
@@ -201,7 +204,7 @@ Public Class HS_rptAnalysisCost
         End With
         Grid()
 
-        ' Handlers are attached after Grid(), so no click reaches Print before the bands exist.
+        ' Handlers are attached after Grid(), so no click reaches Print before the grid is laid out.
         AddHandler JS_PrintBar1.ClickPrint, New JS_PrintBar.OnClickPrint(AddressOf ClickPrint)
         AddHandler JS_PrintBar1.ClickGrid, New JS_PrintBar.OnClickGrid(AddressOf ClickGrid)
         AddHandler JS_PrintBar1.ClickPivot, New JS_PrintBar.OnClickPivot(AddressOf ClickPivot)

@@ -6,8 +6,8 @@ Public Class HS_rptAnalysisItem
     Public Property ParaFR As New JS_ParaFR
 
     ''' <summary>
-    ''' Builds the banded layout once on load: saved layout first, then the fixed header bands over
-    ''' named data columns.
+    ''' Builds the banded layout once on load: saved layout first, then, when it has columns, the
+    ''' fixed header bands over them by name.
     ''' </summary>
     Private Sub Grid()
         'Define Grid
@@ -27,6 +27,7 @@ Public Class HS_rptAnalysisItem
             .OptionsBehavior.AutoPopulateColumns = IIf(dgbGrid.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
 
         'Add Band
         Dim bandHeader1 As New JS_HeaderBand
@@ -90,6 +91,8 @@ Public Class HS_rptAnalysisItem
         dgbGrid.BestFitColumns()
     End Sub
     Private Sub ColHide()
+        ' With no saved columns the grid takes the data's columns as they come: none to hide by name.
+        If dgbGrid.OptionsBehavior.AutoPopulateColumns Then Exit Sub
         ' Option 1 is employee detail and 2 is department summary, so employee columns show only
         ' for 1 and the per-employee average band only for 2.
         dgbGrid.Columns("EmpID").Visible = (AP_Option21.Value = 1)
@@ -263,7 +266,7 @@ Public Class HS_rptAnalysisItem
         'Grid
         Call Grid()
 
-        ' Handlers are attached after Grid so no button can run Print before the bands exist.
+        ' Handlers are attached after Grid so no button can run Print before the grid is laid out.
         AddHandler JS_PrintBar1.ClickPrint, AddressOf ClickPrint
         AddHandler JS_PrintBar1.ClickGrid, AddressOf ClickGrid
         AddHandler JS_PrintBar1.ClickPivot, AddressOf ClickPivot

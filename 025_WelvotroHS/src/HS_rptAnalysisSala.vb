@@ -27,10 +27,11 @@ Public Class HS_rptAnalysisSala
 
         With dgbGrid
             ' Columns are generated only when the saved layout brought none. The bands below look
-            ' columns up by these exact names, so the data must supply them.
+            ' columns up by these exact names, so they are built only from saved columns.
             .OptionsBehavior.AutoPopulateColumns = IIf(.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
 
         oBandDate1 = New Libs.JS_HeaderBand
         With oBandDate1
@@ -101,6 +102,8 @@ Public Class HS_rptAnalysisSala
     End Sub
 
     Private Sub ColHide()
+        ' With no saved columns the grid takes the data's columns as they come: none to hide by name.
+        If dgbGrid.OptionsBehavior.AutoPopulateColumns Then Exit Sub
         With dgbGrid
             ' The department summary (2) shows the staff count column. Staff detail (1) shows
             ' employee ID and name instead.

@@ -24,6 +24,7 @@ Public Class HS_rptLoan
             .OptionsBehavior.AutoPopulateColumns = IIf(.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
 
         Dim zBand1 As New JS_HeaderBand
         With zBand1

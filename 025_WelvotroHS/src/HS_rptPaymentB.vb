@@ -20,6 +20,7 @@ Public Class HS_rptPaymentB
             .OptionsBehavior.AutoPopulateColumns = CType(IIf(.Columns.Count <= 0, True, False), Boolean)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
         'Bang 1
         bandedParent = New JS_HeaderBand With {.Caption = "Ngân hàng thụ hưởng", .VisibleIndex = 2}
         bandedParent.Columns.Add(dgbGrid.Columns("BankNo"))

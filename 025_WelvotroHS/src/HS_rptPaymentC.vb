@@ -25,6 +25,7 @@ Public Class HS_rptPaymentC
             .OptionsBehavior.AutoPopulateColumns = IIf(.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
         'Begin Group Band
         Dim headerBand As New Libs.JS_HeaderBand
         With headerBand

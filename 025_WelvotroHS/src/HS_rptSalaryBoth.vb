@@ -26,6 +26,7 @@ Public Class HS_rptSalaryBoth
             .OptionsBehavior.AutoPopulateColumns = IIf(.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
 
 #End Region
 
@@ -33,8 +34,8 @@ Public Class HS_rptSalaryBoth
         With bPayDate
             .Caption = "Lương thời gian"
             .VisibleIndex = 2
-            ' The named columns must already exist when Grid runs, because the bands take them by
-            ' name from dgbGrid.Columns.
+            ' The bands are built only from saved columns, because they take them by name from
+            ' dgbGrid.Columns.
             .Columns.Add(dgbGrid.Columns("SalaryAmt1S"))
             .Columns.Add(dgbGrid.Columns("SalaryAmt1A"))
             .Columns.Add(dgbGrid.Columns("SalaryAmt1T"))

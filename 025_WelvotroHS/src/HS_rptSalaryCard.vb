@@ -39,6 +39,7 @@ Public Class HS_rptSalaryCard
             .OptionsBehavior.AutoPopulateColumns = IIf(.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
         '***************************************************Tạo band
         Dim GroupGarner, GroupWorkDay, GroupSalary1, GroupSalary2, GroupOther, GroupIncome, GroupDeduction, GroupIncome2, GroupRemain As Libs.JS_HeaderBand
 
@@ -266,7 +267,7 @@ Public Class HS_rptSalaryCard
 
         Grid()
 
-        ' The buttons are wired after Grid(), so no click can run before the bands exist.
+        ' The buttons are wired after Grid(), so no click can run before the grid is laid out.
         AddHandler JS_PrintBar1.ClickPrint, AddressOf ClickPrint
         AddHandler JS_PrintBar1.ClickGrid, AddressOf ClickGrid
         AddHandler JS_PrintBar1.ClickPivot, AddressOf ClickPivot

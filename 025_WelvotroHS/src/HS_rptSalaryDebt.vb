@@ -14,6 +14,7 @@ Public Class HS_rptSalaryDebt
             .OptionsBehavior.AutoPopulateColumns = IIf(dgbGrid.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
 
         Dim gbInfo2 As Libs.JS_HeaderBand 'Thong tin them
         gbInfo2 = New JS_HeaderBand

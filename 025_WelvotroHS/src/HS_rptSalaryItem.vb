@@ -24,6 +24,7 @@ Public Class HS_rptSalaryItem
             .OptionsBehavior.AutoPopulateColumns = IIf(.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
         ' Setup Header Band
         Dim HB1 As New JS_HeaderBand : With HB1
             .Caption = "Đơn giá"

@@ -22,6 +22,7 @@ Public Class HS_rptSalaryPay : Inherits Libs.JS_Form
             .OptionsBehavior.AutoPopulateColumns = IIf(dgbGrid.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
 
         xBand1 = New Libs.JS_HeaderBand
         With xBand1

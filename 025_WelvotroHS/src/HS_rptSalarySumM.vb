@@ -19,6 +19,7 @@ Public Class HS_rptSalarySumM
             .OptionsBehavior.AutoPopulateColumns = IIf(.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
         ' Tổng công
         Dim band0 As New JS_HeaderBand
         With band0

@@ -37,6 +37,7 @@ Public Class HS_rptSalarySumY
             .OptionsBehavior.AutoPopulateColumns = IIf(.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
 
         Dim bndWorkDay As New JS_HeaderBand
         With bndWorkDay

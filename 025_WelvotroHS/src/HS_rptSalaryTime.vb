@@ -18,6 +18,7 @@ Public Class HS_rptSalaryTime
             .OptionsBehavior.AutoPopulateColumns = IIf(dgbGrid.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
         'Group Lương
         Dim lGr1 As New JS_HeaderBand
         With lGr1
