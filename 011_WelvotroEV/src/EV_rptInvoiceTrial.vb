@@ -28,6 +28,7 @@ Public Class EV_rptInvoiceTrial
             .OptionsBehavior.AutoPopulateColumns = CBool(IIf(dgbGrid.Columns.Count <= 0, True, False))
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
 
         Dim band1 = New JS_HeaderBand With {.Caption = "", .VisibleIndex = 2}
         band1.Columns.Add(dgbGrid.Columns("InvCount"))
