@@ -657,6 +657,28 @@ Public Class MMTests
         Assert.Contains(Material, CStr(Session.Find(Of Welvotro.FR.FR_clsPrint)(preview, "PrintFR").Report.GetParameterValue("OptionText")))
     End Sub
 
+    ' A report whose saved layout has no columns opens, and its grid takes columns of the data it shows.
+    <Theory>
+    <InlineData("MM43")> <InlineData("MM45")> <InlineData("MM47")> <InlineData("MM48")> <InlineData("MM49")> <InlineData("MM61")>
+    <InlineData("MM62", "dgbGrid1")> <InlineData("MM63")> <InlineData("MM67")> <InlineData("MM68", "dgbDetail")> <InlineData("MM69")>
+    <InlineData("MM71")> <InlineData("MM76")> <InlineData("MM81")> <InlineData("MM82")> <InlineData("MM83")> <InlineData("MM84")>
+    <InlineData("MM85")> <InlineData("MM86")> <InlineData("MM87")> <InlineData("MM88")> <InlineData("MM89")>
+    Public Sub Reports_WithoutSavedColumnsShowTheDatasColumns(code As String, Optional view As String = "dgbGrid")
+        Exec("UPDATE AP_tblGridColu SET GridID = 'T150' WHERE GridID = '" & code & "'")
+        JS_dtGridColu = Nothing
+        Try
+            Dim screen As Form = Nothing
+            Assert.Null(Session.Thrown(Sub() screen = Session.Open(code)))
+            Session.Press(screen, "btnGrid")
+            Dim grid = Session.Find(Of GridView)(screen, view)
+            Assert.Contains(grid.Columns.Cast(Of DevExpress.XtraGrid.Columns.GridColumn), Function(c) CType(grid.DataSource, DataTable).Columns.Contains(c.FieldName))
+            screen.Close()
+        Finally
+            Exec("UPDATE AP_tblGridColu SET GridID = '" & code & "' WHERE GridID = 'T150'")
+            JS_dtGridColu = Nothing
+        End Try
+    End Sub
+
     ' MN's tools: the material page's Tool button shows them, and the tree's approval approves every version of the product.
     <Fact>
     Public Sub Norm_ToolsApproveEveryVersionOfTheProduct()

@@ -30,6 +30,7 @@ Public Class MM_rptEvaluation
             .OptionsBehavior.AutoPopulateColumns = IIf(.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
 
         ' Bands pick columns by field name, so these names must match columns the grid actually
         ' has.

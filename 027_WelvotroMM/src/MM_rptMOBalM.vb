@@ -51,6 +51,7 @@ Public Class MM_rptMOBalM
             .OptionsBehavior.AutoPopulateColumns = IIf(.Columns.Count <= 0, True, False) ' True: tự động get field trên lưới
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
 
         'Tùy biến Band 1
         aBand1 = New JS_HeaderBand
@@ -58,7 +59,7 @@ Public Class MM_rptMOBalM
             .Caption = "Số lượng nguyên liệu tồn (dư)"
             .VisibleIndex = 2
             ' The bands look up columns by field name, so these names must match columns of the
-            ' procedure's result.
+            ' saved layout.
             .Columns.Add(dgbGrid.Columns("UM1Name"))
             .Columns.Add(dgbGrid.Columns("QtyUM1D"))
             .Columns.Add(dgbGrid.Columns("UM2Name"))

@@ -18,6 +18,7 @@ Public Class MM_rptMOListME
             .OptionsBehavior.AutoPopulateColumns = IIf(.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
 
         Dim _bandSoluongxuat As New JS_HeaderBand
         With _bandSoluongxuat

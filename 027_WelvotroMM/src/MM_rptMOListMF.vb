@@ -30,6 +30,7 @@ Public Class MM_rptMOListMF
             .OptionsBehavior.AutoPopulateColumns = IIf(.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
 
         Dim bandSL As New JS_HeaderBand : With bandSL
             .Caption = "Số lượng SX/GC"

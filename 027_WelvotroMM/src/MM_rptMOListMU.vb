@@ -34,6 +34,7 @@ Public Class MM_rptMOListMU : Inherits JS_Form
             .OptionsBehavior.AutoPopulateColumns = IIf(.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
 
         Dim oGrpUM As New JS_HeaderBand
         With oGrpUM

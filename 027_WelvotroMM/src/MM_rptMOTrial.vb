@@ -26,6 +26,7 @@ Public Class MM_rptMOTrial
         ' Columns are only created from the data when the saved layout for this menu defines none.
         dgbGrid.OptionsBehavior.AutoPopulateColumns = IIf(dgbGrid.Columns.Count <= 0, True, False)
         dgbGrid.OptionsBehavior.ReadOnly = True
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
 
         Dim bndMO As New JS_HeaderBand
         With bndMO

@@ -24,6 +24,7 @@ Public Class MM_rptMOTrialF
             .OptionsBehavior.AutoPopulateColumns = IIf(.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
 
         ' Each band takes its columns by name, so these names must match columns present after the
         ' layout is applied.

@@ -19,6 +19,7 @@ Public Class MM_rptMOTrialM
             .OptionsBehavior.AutoPopulateColumns = IIf(dgbGrid.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
 
         Dim bdU1 As New JS_HeaderBand
         Dim bdQU1 As New JS_HeaderBand

@@ -19,6 +19,7 @@ Public Class MM_rptMOclosed
             .OptionsBehavior.AutoPopulateColumns = IIf(.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
 
         Dim bandItem As New JS_HeaderBand
         With bandItem

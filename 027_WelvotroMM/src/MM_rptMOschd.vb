@@ -40,6 +40,8 @@ Public Class MM_rptMOschd
             .OptionsSelection.MultiSelectMode = GridMultiSelectMode.CellSelect
             .OptionsSelection.CheckBoxSelectorColumnWidth = 40
         End With
+        ' Without saved columns only the date band, which DateCol fills, is added.
+        If dgbGrid.Columns.Count <= 0 Then dgbGrid.Bands.Add(grdBandDate) : Exit Sub
 
         Dim grd1 As New JS_HeaderBand
         With grd1

@@ -10,7 +10,7 @@ Public Class MM_rptMPProgr
     Property ParaFR As New JS_ParaFR
     ''' <summary>
     ''' The saved layout for this menu is applied first. Columns are generated automatically only
-    ''' when that layout produced none, and the bands then take their columns by name.
+    ''' when that layout produced none; otherwise the bands take its columns by name.
     ''' </summary>
     Private Sub Grid1()
         dgcGrid.Dock = DockStyle.Fill
@@ -26,6 +26,7 @@ Public Class MM_rptMPProgr
             .OptionsBehavior.AutoPopulateColumns = IIf(.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid1.Columns.Count <= 0 Then Exit Sub
 
         Dim band1 As New JS_HeaderBand
         With band1
@@ -83,6 +84,7 @@ Public Class MM_rptMPProgr
             .OptionsBehavior.AutoPopulateColumns = IIf(.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid2.Columns.Count <= 0 Then Exit Sub
 
         Dim band1 As New JS_HeaderBand
         With band1

@@ -19,6 +19,7 @@ Public Class MM_rptMPTrial
             .OptionsSelection.MultiSelectMode = DevExpress.XtraGrid.Views.Grid.GridMultiSelectMode.CellSelect
             .OptionsSelection.CheckBoxSelectorColumnWidth = 40
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
 
         ' The bands take their columns by name from the grid. These columns must already exist, so
         ' the layout step above has to run first.

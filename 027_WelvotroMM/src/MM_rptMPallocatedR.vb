@@ -30,6 +30,7 @@ Public Class MM_rptMPallocatedR
             .OptionsSelection.MultiSelectMode = GridMultiSelectMode.CellSelect
             .OptionsSelection.CheckBoxSelectorColumnWidth = 40
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
 
         '-----------------------
         Dim oCols As JS_HeaderBand

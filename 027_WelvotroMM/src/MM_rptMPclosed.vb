@@ -27,6 +27,7 @@ Public Class MM_rptMPclosed
             .OptionsBehavior.AutoPopulateColumns = IIf(.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbDetail.Columns.Count <= 0 Then Exit Sub
 
         Dim Head1 As New JS_HeaderBand
         With Head1

@@ -24,6 +24,7 @@ Public Class MM_rptMPplan
             .OptionsSelection.MultiSelectMode = DevExpress.XtraGrid.Views.Grid.GridMultiSelectMode.CellSelect
             .OptionsSelection.CheckBoxSelectorColumnWidth = 40
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
         ' The columns are looked up by field name before any data is bound. So they must already
         ' exist from the saved layout.
         Dim bdHoach_Dinh = New JS_HeaderBand With {.Caption = "Hoạch định", .VisibleIndex = 2}

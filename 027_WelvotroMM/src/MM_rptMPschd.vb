@@ -49,6 +49,8 @@ Public Class MM_rptMPschd
             .OptionsSelection.MultiSelectMode = GridMultiSelectMode.CellSelect
             .OptionsSelection.CheckBoxSelectorColumnWidth = 40
         End With
+        ' Without saved columns only the date band, which DateCol fills, is added.
+        If dgbGrid.Columns.Count <= 0 Then dgbGrid.Bands.Add(grdBandDate) : Exit Sub
 
         Dim bandQty1 As JS_HeaderBand
         Dim bandQty2 As JS_HeaderBand

@@ -36,6 +36,7 @@ Public Class MM_rptMRlogs
             .OptionsBehavior.AutoPopulateColumns = IIf(.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
 
         Dim Band1 = New JS_HeaderBand
         With Band1

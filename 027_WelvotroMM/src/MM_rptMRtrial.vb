@@ -25,6 +25,7 @@ Public Class MM_rptMRtrial
             .OptionsBehavior.AutoPopulateColumns = IIf(.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
 
         Dim aBand As New JS_HeaderBand
         With aBand

@@ -19,7 +19,8 @@ Public Class MM_rptManuTrial
             .OptionsBehavior.AutoPopulateColumns = IIf(dgbGrid.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
-        ' The bands below look up columns by name, so the layout or data must supply QtyUMM,
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
+        ' The bands below look up columns by name, so the saved layout must supply QtyUMM,
         ' QtyUMF, QtyUMS, QtyUMD, ProPer, ScrapPer, LostPer, SOID, MPID, RItemID, RColorID and
         ' RSizeID.
         Dim bandRawData As New Libs.JS_HeaderBand

@@ -30,6 +30,7 @@ Public Class MM_rptMaterialM
             .OptionsBehavior.AutoPopulateColumns = IIf(dgbGrid.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
 
         ' Every field name added to a band below must exist in the grid's columns.
         Dim Band2 As New JS_HeaderBand

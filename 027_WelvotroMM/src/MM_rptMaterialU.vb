@@ -34,6 +34,7 @@ Public Class MM_rptMaterialU
             .OptionsBehavior.AutoPopulateColumns = IIf(dgbGrid.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
 
         Dim oBand2 = New JS_HeaderBand
         With oBand2

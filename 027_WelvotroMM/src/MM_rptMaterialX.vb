@@ -26,13 +26,14 @@ Public Class MM_rptMaterialX
             .OptionsBehavior.AutoPopulateColumns = IIf(.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
         Dim gbQty As New JS_HeaderBand
         With gbQty
             .Caption = "Số lượng"
             .VisibleIndex = 2
 
             ' The bands find their columns by field name, so these names must match the columns
-            ' the procedure returns.
+            ' of the saved layout.
             .Columns.Add(dgbGrid.Columns("UM1Name"))
             .Columns.Add(dgbGrid.Columns("QtyUM1"))
             .Columns.Add(dgbGrid.Columns("UM2Name"))
