@@ -93,6 +93,26 @@ Public Class BMTests
         Assert.Equal("BMTK=1500000 BMTL=70000", values)
     End Sub
 
+    ' A report whose saved layout has no columns opens, and its grid takes the columns of the data (for the items' plans).
+    <Theory>
+    <InlineData("BM52", "BudgetValue")>
+    <InlineData("BM62", "ActualValue")>
+    Public Sub Report_WithoutSavedColumnsShowsTheDatasColumns(code As String, column As String)
+        Exec("UPDATE AP_tblGridColu SET GridID = '" & code & "T7' WHERE GridID = '" & code & "'")
+        JS_dtGridColu = Nothing
+        Try
+            Dim screen As Form = Nothing
+            Assert.Null(Session.Thrown(Sub() screen = Session.Open(code)))
+            Session.Enter(screen, "cmbApplyID", "IT")
+            Session.Press(screen, "btnGrid")
+            Assert.NotNull(Session.Find(Of GridView)(screen, "dgbGrid").Columns(column))
+            screen.Close()
+        Finally
+            Exec("UPDATE AP_tblGridColu SET GridID = '" & code & "' WHERE GridID = '" & code & "T7'")
+            JS_dtGridColu = Nothing
+        End Try
+    End Sub
+
     ' BMC: the types button fills a new plan's lines; a payment's amount above nought is refused, below nought saved; reopened with
     ' the types' names, and printed.
     <Fact>

@@ -443,6 +443,28 @@ Public Class PMTests
         Assert.Contains(expected, Preview(screen, code))
     End Sub
 
+    ' A report whose saved layout has no columns opens, and its grid takes the columns of the data.
+    <Theory>
+    <InlineData("PM15", "BaseAmtBefVat")>
+    <InlineData("PM29", "BaseCost1BefVat")>
+    <InlineData("PM83", "QtyUM1")>
+    <InlineData("PM85", "QtyUM1POM")>
+    <InlineData("PM89", "iDelivery")>
+    Public Sub Report_WithoutSavedColumnsShowsTheDatasColumns(code As String, column As String)
+        Exec("UPDATE AP_tblGridColu SET GridID = '" & code & "T7' WHERE GridID = '" & code & "'")
+        JS_dtGridColu = Nothing
+        Try
+            Dim screen As Form = Nothing
+            Assert.Null(Session.Thrown(Sub() screen = Session.Open(code)))
+            Session.Press(screen, "btnGrid")
+            Assert.NotNull(Session.Find(Of GridView)(screen, "dgbGrid").Columns(column))
+            screen.Close()
+        Finally
+            Exec("UPDATE AP_tblGridColu SET GridID = '" & code & "' WHERE GridID = '" & code & "T7'")
+            JS_dtGridColu = Nothing
+        End Try
+    End Sub
+
     ' PM56's Pivot reads the period's lines that its procedure keeps for it: the receipt of 5 and the return of 2, signed.
     <Fact>
     Public Sub ViewPivot_KeepsTheLinesItsPivotReads()

@@ -31,10 +31,11 @@ Public Class PM_rptPOAssess
 
         With Me.dgbGrid
             ' Columns are auto-created only when the saved layout supplied none. The bands below
-            ' look up columns by field name, so those fields must exist either way.
+            ' look up columns by field name, so they are built only from saved columns.
             .OptionsBehavior.AutoPopulateColumns = IIf(.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If Me.dgbGrid.Columns.Count <= 0 Then Exit Sub
 
         Dim _RecieveBand As New JS_HeaderBand
         With _RecieveBand

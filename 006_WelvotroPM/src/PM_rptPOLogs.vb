@@ -20,10 +20,11 @@ Public Class PM_rptPOLogs
         End With
         With dgbGrid
             ' Columns are generated only when the saved layout supplied none. The bands below look
-            ' their columns up by field name.
+            ' their columns up by field name, so they are built only from saved columns.
             .OptionsBehavior.AutoPopulateColumns = IIf(.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then GoTo PrintStatus
 
         'Đơn vị tính giao dịch
         Dim _bdCaptionUM As New Libs.JS_HeaderBand
@@ -89,6 +90,7 @@ Public Class PM_rptPOLogs
         If _bdCaptionValue.Visible Then dgbGrid.Bands.Add(_bdCaptionValue)
         dgbGrid.Bands.Add(_bdCaptionOrther)
 
+PrintStatus:
         Dim cls As New AP.AP_clsFramework With {.TransID = "PO"}
         cls.DataLoad()
         ' This replaces the designer default for optPO. A drill-down in Me_Activated sets optPO

@@ -35,14 +35,15 @@ Public Class PM_rptPOparent
         ' Columns are generated from the data only when the saved layout defined none.
         dgbGrid.OptionsBehavior.AutoPopulateColumns = IIf(dgbGrid.Columns.Count <= 0, True, False)
         dgbGrid.OptionsBehavior.ReadOnly = True
+        If dgbGrid.Columns.Count <= 0 Then GoTo PrintStatus
 
         'Create Band
         Dim bndDVT1 As New JS_HeaderBand
         With bndDVT1
             .Caption = "ĐVT giao dịch"
             .VisibleIndex = 2
-            ' Bands pick up columns by field name. These names must exist in the grid layout or
-            ' the returned table.
+            ' Bands pick up columns by field name, so they are built only from the saved grid
+            ' layout's columns.
             .Columns.Add(dgbGrid.Columns("UMName"))
             .Columns.Add(dgbGrid.Columns("QtyUMPOM"))
             .Columns.Add(dgbGrid.Columns("QtyUMPOP"))
@@ -91,6 +92,7 @@ Public Class PM_rptPOparent
             .Bands.Add(bndOther)
         End With
 
+PrintStatus:
         ' The order status option starts from the PO setting vPrintStatus.
         With New AP_clsFramework With {.TransID = "PO"}
             .DataLoad()

@@ -24,6 +24,7 @@ Public Class PM_rptPriceCalc
             .OptionsBehavior.AutoPopulateColumns = CType(IIf(dgbGrid.Columns.Count <= 0, True, False), Boolean)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
         Dim bItem As New JS_HeaderBand
         With bItem
             .Caption = "Mặt hàng"

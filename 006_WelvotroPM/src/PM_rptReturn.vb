@@ -24,6 +24,7 @@ Public Class PM_rptReturn
             .OptionsBehavior.AutoPopulateColumns = IIf(.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
         Dim _Band2 As New JS_HeaderBand
         With _Band2
             .Caption = "Mặt hàng"

@@ -28,6 +28,7 @@ Public Class IM_rptAbcJournal
             ' saved layout is never extended by the data source.
             .OptionsBehavior.AutoPopulateColumns = IIf(.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
+            If .Columns.Count <= 0 Then Exit Sub
             ' Cost amounts are hidden when the module shows quantities only; quantity columns
             ' stay.
             If AP_Shared.DefaultIM.IsOnlyQty = True Then

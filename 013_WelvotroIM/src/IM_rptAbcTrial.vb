@@ -23,7 +23,8 @@ Public Class IM_rptAbcTrial : Inherits JS_Form
             ' stored layout decides which columns exist.
             .OptionsBehavior.AutoPopulateColumns = IIf(dgbGrid.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
-            ' These lookups need the layout or data binding to have created every named column.
+            If .Columns.Count <= 0 Then Exit Sub
+            ' These lookups need the saved layout to have created every named column.
             ' When only quantities are allowed, all unit-cost and amount columns are hidden for
             ' the three units of measure.
             If AP_Shared.DefaultIM.IsOnlyQty Then

@@ -25,6 +25,7 @@ Public Class IM_rptColorSize51
             .OptionsBehavior.AutoPopulateColumns = IIf(.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
 
         Dim bdFixed As JS_HeaderBand = New JS_HeaderBand
         Dim bdUM1 As JS_HeaderBand = New JS_HeaderBand

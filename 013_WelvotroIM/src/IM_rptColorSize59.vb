@@ -22,6 +22,7 @@ Public Class IM_rptColorSize59
             .OptionsBehavior.AutoPopulateColumns = IIf(dgbGrid.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
 
         ' The unit bands take columns by name, so the result set and layout must keep the UM1 to
         ' UM3 name and quantity columns.

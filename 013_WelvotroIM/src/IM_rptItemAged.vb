@@ -30,6 +30,7 @@ Public Class IM_rptItemAged
             .OptionsBehavior.AutoPopulateColumns = IIf(.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
 
 
         ' ------------------------------------------------------------Gom nhóm ---------------  
@@ -38,7 +39,7 @@ Public Class IM_rptItemAged
             .Caption = "Giá trị - Tuổi tồn kho"
             .VisibleIndex = 2
             ' The band columns are looked up by field name. These names must match the columns the
-            ' layout or the data source provides.
+            ' saved layout provides.
             .Columns.Add(dgbGrid.Columns("ImpDate"))
             .Columns.Add(dgbGrid.Columns("StoreAged"))
             .Columns.Add(dgbGrid.Columns("DCostAmt"))

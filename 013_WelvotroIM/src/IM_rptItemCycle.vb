@@ -25,6 +25,7 @@ Public Class IM_rptItemCycle
             .OptionsBehavior.AutoPopulateColumns = IIf(.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
 
         ' The bands take columns by field name, so these fields must already exist in the grid
         ' when Grid runs.

@@ -52,6 +52,7 @@ Public Class IM_rptItemEnd
             ' Columns are generated from data only when the saved layout defined none.
             .OptionsBehavior.AutoPopulateColumns = IIf(.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
+            If .Columns.Count <= 0 Then Exit Sub
 
             ' Columns are looked up by field name. Renaming a query field breaks these lookups and
             ' the band setup below.

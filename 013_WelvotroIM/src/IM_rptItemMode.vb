@@ -56,6 +56,7 @@ Public Class IM_rptItemMode
             ' Columns are generated from the data only when the saved layout supplied none.
             .OptionsBehavior.AutoPopulateColumns = IIf(.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
+            If .Columns.Count <= 0 Then Exit Sub
             ' In quantity-only mode the cost amount columns are hidden in both the receipt and
             ' issue bands.
             If AP_Shared.DefaultIM.IsOnlyQty = True Then

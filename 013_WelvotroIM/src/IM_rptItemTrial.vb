@@ -38,6 +38,7 @@ Public Class IM_rptItemTrial
             ' lookups below need every named column to exist.
             .OptionsBehavior.AutoPopulateColumns = IIf(.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
+            If .Columns.Count <= 0 Then Exit Sub
             ' The cost columns are hidden rather than left out, so they are still placed in the
             ' bands below.
             If AP_Shared.DefaultIM.IsOnlyQty Then

@@ -16,6 +16,7 @@ Public Class IM_rptLocalTrial : Inherits Libs.JS_Form
             ' Columns are generated from the data only if the layout supplied none.
             .OptionsBehavior.AutoPopulateColumns = IIf(.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
+            If .Columns.Count <= 0 Then Exit Sub
             ' Quantity-only mode hides every unit-cost and amount column. Units 2 and 3 have no
             ' amount column.
             If (AP.AP_Shared.DefaultIM.IsOnlyQty = True) Then

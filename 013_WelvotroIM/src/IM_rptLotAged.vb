@@ -25,14 +25,14 @@ Public Class IM_rptLotAged
             .OptionsBehavior.AutoPopulateColumns = IIf(.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
 
         Dim _bandLot As New JS_HeaderBand
         With _bandLot
             .Caption = "Thông tin lô"
             ' Indexes 2 to 5 place these bands after the fixed and scroll item bands.
             .VisibleIndex = 2
-            ' Columns are found by field name, so these fields must exist after Layout() or
-            ' auto-population.
+            ' Columns are found by field name, so these fields must exist after Layout().
             .Columns.Add(dgbGrid.Columns("LotNo"))
             .Columns.Add(dgbGrid.Columns("MfdDate"))
             .Columns.Add(dgbGrid.Columns("ExpDate"))

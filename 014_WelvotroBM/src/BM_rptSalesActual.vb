@@ -20,6 +20,7 @@ Public Class BM_rptSalesActual
             .OptionsBehavior.AutoPopulateColumns = IIf(.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
         ' Band columns are looked up by field name, so these names must match the columns in the
         ' grid.
         Dim iBand1 As New JS_HeaderBand

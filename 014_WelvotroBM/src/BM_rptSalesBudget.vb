@@ -25,6 +25,7 @@ Public Class BM_rptSalesBudget
             .OptionsBehavior.AutoPopulateColumns = IIf(.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
         dgBand = New JS_HeaderBand
         With dgBand
             .Caption = "Doanh số kế hoạch"

@@ -26,6 +26,7 @@ Public Class CB_rptDPTrial : Inherits JS_Form
         ' Columns are auto-populated only when the saved layout supplied none.
         dgbGrid.OptionsBehavior.AutoPopulateColumns = CType(IIf(dgbGrid.Columns.Count <= 0, True, False), Boolean)
         dgbGrid.OptionsBehavior.ReadOnly = True
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
 
         Dim objHB1 As New JS_HeaderBand
         With objHB1

@@ -19,6 +19,7 @@ Public Class CB_rptDRTrial
             .OptionsBehavior.AutoPopulateColumns = IIf(.Columns.Count <= 0, True, False)
             .OptionsBehavior.ReadOnly = True
         End With
+        If dgbGrid.Columns.Count <= 0 Then Exit Sub
 
         Dim band1 = New JS_HeaderBand() With {.Caption = "Tiền hạch toán", .VisibleIndex = 2}
         ' These columns must already exist from the layout loaded above, because the grid has no
