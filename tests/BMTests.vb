@@ -97,7 +97,7 @@ Public Class BMTests
     <Theory>
     <InlineData("BM52", "BudgetValue")>
     <InlineData("BM62", "ActualValue")>
-    Public Sub Report_WithoutSavedColumnsShowsTheDatasColumns(code As String, column As String)
+    Public Sub Reports_WithoutSavedColumnsShowTheDatasColumns(code As String, column As String)
         Exec("UPDATE AP_tblGridColu SET GridID = '" & code & "T7' WHERE GridID = '" & code & "'")
         JS_dtGridColu = Nothing
         Try

@@ -250,7 +250,7 @@ Public Class CBTests
     <Theory>
     <InlineData("CB81", "BaseAmtRM")>
     <InlineData("CB82", "BaseAmtRM")>
-    Public Sub Report_WithoutSavedColumnsShowsTheDatasColumns(code As String, column As String)
+    Public Sub Reports_WithoutSavedColumnsShowTheDatasColumns(code As String, column As String)
         Exec("UPDATE AP_tblGridColu SET GridID = '" & code & "T7' WHERE GridID = '" & code & "'")
         JS_dtGridColu = Nothing
         Try

@@ -450,7 +450,7 @@ Public Class PMTests
     <InlineData("PM83", "QtyUM1")>
     <InlineData("PM85", "QtyUM1POM")>
     <InlineData("PM89", "iDelivery")>
-    Public Sub Report_WithoutSavedColumnsShowsTheDatasColumns(code As String, column As String)
+    Public Sub Reports_WithoutSavedColumnsShowTheDatasColumns(code As String, column As String)
         Exec("UPDATE AP_tblGridColu SET GridID = '" & code & "T7' WHERE GridID = '" & code & "'")
         JS_dtGridColu = Nothing
         Try
