@@ -98,19 +98,7 @@ Public Class BMTests
     <InlineData("BM52", "BudgetValue")>
     <InlineData("BM62", "ActualValue")>
     Public Sub Reports_WithoutSavedColumnsShowTheDatasColumns(code As String, column As String)
-        Exec("UPDATE AP_tblGridColu SET GridID = '" & code & "T7' WHERE GridID = '" & code & "'")
-        JS_dtGridColu = Nothing
-        Try
-            Dim screen As Form = Nothing
-            Assert.Null(Session.Thrown(Sub() screen = Session.Open(code)))
-            Session.Enter(screen, "cmbApplyID", "IT")
-            Session.Press(screen, "btnGrid")
-            Assert.NotNull(Session.Find(Of GridView)(screen, "dgbGrid").Columns(column))
-            screen.Close()
-        Finally
-            Exec("UPDATE AP_tblGridColu SET GridID = '" & code & "' WHERE GridID = '" & code & "T7'")
-            JS_dtGridColu = Nothing
-        End Try
+        Session.GridWithoutSavedColumns(code, Sub(grid) Assert.NotNull(grid.Columns(column)), fill:=Sub(screen) Session.Enter(screen, "cmbApplyID", "IT"))
     End Sub
 
     ' BMC: the types button fills a new plan's lines; a payment's amount above nought is refused, below nought saved; reopened with

@@ -251,18 +251,7 @@ Public Class CBTests
     <InlineData("CB81", "BaseAmtRM")>
     <InlineData("CB82", "BaseAmtRM")>
     Public Sub Reports_WithoutSavedColumnsShowTheDatasColumns(code As String, column As String)
-        Exec("UPDATE AP_tblGridColu SET GridID = '" & code & "T7' WHERE GridID = '" & code & "'")
-        JS_dtGridColu = Nothing
-        Try
-            Dim screen As Form = Nothing
-            Assert.Null(Session.Thrown(Sub() screen = Session.Open(code)))
-            Session.Press(screen, "btnGrid")
-            Assert.NotNull(Session.Find(Of GridView)(screen, "dgbGrid").Columns(column))
-            screen.Close()
-        Finally
-            Exec("UPDATE AP_tblGridColu SET GridID = '" & code & "' WHERE GridID = '" & code & "T7'")
-            JS_dtGridColu = Nothing
-        End Try
+        Session.GridWithoutSavedColumns(code, Sub(grid) Assert.NotNull(grid.Columns(column)))
     End Sub
 
     ' A payment request of 2500 that the user approved, 1000 of it paid by a voucher that took its line: its approval is one that a

@@ -379,19 +379,7 @@ Public Class DMTests
     <InlineData("DM73", "DM13")>
     <InlineData("DM77")>
     Public Sub Reports_WithoutSavedColumnsShowTheDatasColumns(code As String, Optional layout As String = Nothing, Optional grid As String = "dgbGrid")
-        layout = If(layout, code)
-        Exec("UPDATE AP_tblGridColu SET GridID = '" & layout & "T7' WHERE GridID = '" & layout & "'")
-        JS_dtGridColu = Nothing
-        Try
-            Dim screen As Form = Nothing
-            Assert.Null(Session.Thrown(Sub() screen = Session.Open(code)))
-            Session.Press(screen, "btnGrid")
-            Assert.True(Session.Find(Of GridView)(screen, grid).Columns.Count > 0)
-            screen.Close()
-        Finally
-            Exec("UPDATE AP_tblGridColu SET GridID = '" & layout & "' WHERE GridID = '" & layout & "T7'")
-            JS_dtGridColu = Nothing
-        End Try
+        Session.GridWithoutSavedColumns(code, Sub(view) Assert.True(view.Columns.Count > 0), layout, grid)
     End Sub
 
     ' A double-click on a report row's cell, as the user does.

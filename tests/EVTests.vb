@@ -354,14 +354,7 @@ Public Class EVTests
     ' EV31 whose saved layout has no columns opens, and its grid takes the columns of the data.
     <Fact>
     Public Sub InvoiceTrial_WithoutSavedColumnsShowsTheDatasColumns()
-        Exec("UPDATE AP_tblGridColu SET GridID = 'EV31T' WHERE GridID = 'EV31'")
-        JS_dtGridColu = Nothing
-        Try
-            Assert.NotNull(ReportGrid("EV31").Columns("InvCountE"))
-        Finally
-            Exec("UPDATE AP_tblGridColu SET GridID = 'EV31' WHERE GridID = 'EV31T'")
-            JS_dtGridColu = Nothing
-        End Try
+        Session.GridWithoutSavedColumns("EV31", Sub(grid) Assert.NotNull(grid.Columns("InvCountE")))
     End Sub
 
     Private Shared Function ReportGrid(code As String) As DevExpress.XtraGrid.Views.BandedGrid.BandedGridView

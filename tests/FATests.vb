@@ -640,17 +640,6 @@ Public Class FATests
     <InlineData("FA55")>
     <InlineData("FA71")>
     Public Sub Reports_WithoutSavedColumnsShowTheDatasColumns(code As String)
-        Query("UPDATE AP_tblGridColu SET GridID = '" & code & "TFA' WHERE GridID = '" & code & "'")
-        JS_GridInfoLoad()
-        Try
-            Dim screen As Form = Nothing
-            Assert.Null(Session.Thrown(Sub() screen = Session.Open(code)))
-            Session.Press(screen, "btnGrid")
-            Assert.True(Session.Find(Of GridView)(screen, "dgbGrid").Columns.Count > 0)
-            screen.Close()
-        Finally
-            Query("UPDATE AP_tblGridColu SET GridID = '" & code & "' WHERE GridID = '" & code & "TFA'")
-            JS_GridInfoLoad()
-        End Try
+        Session.GridWithoutSavedColumns(code, Sub(grid) Assert.True(grid.Columns.Count > 0))
     End Sub
 End Class

@@ -403,18 +403,7 @@ Public Class HATests
     <InlineData("HA51", "HT61", "WorkHour1")>
     <InlineData("HA73", "HA73", "BankNo")>
     <InlineData("HA74", "HA74", "SexName1")>
-    Public Sub Reports_WithoutSavedColumnsShowTheDatasColumns(code As String, grid As String, column As String)
-        Exec("UPDATE AP_tblGridColu SET GridID = CONCAT('T', GridID) WHERE GridID LIKE '" & grid & "%'")
-        JS_Funs.JS_GridInfoLoad()
-        Try
-            Dim screen As Form = Nothing
-            Assert.Null(Session.Thrown(Sub() screen = Session.Open(code)))
-            Session.Press(screen, "btnGrid")
-            Assert.NotNull(Session.Find(Of GridView)(screen, "dgbGrid").Columns(column))
-            screen.Close()
-        Finally
-            Exec("UPDATE AP_tblGridColu SET GridID = SUBSTRING(GridID, 2) WHERE GridID LIKE 'T" & grid & "%'")
-            JS_Funs.JS_GridInfoLoad()
-        End Try
+    Public Sub Reports_WithoutSavedColumnsShowTheDatasColumns(code As String, layout As String, column As String)
+        Session.GridWithoutSavedColumns(code, Sub(grid) Assert.NotNull(grid.Columns(column)), layout)
     End Sub
 End Class

@@ -269,17 +269,6 @@ Public Class HITests
     <Theory>
     <InlineData("HI43", "TaxNo")>
     Public Sub PitFamily_WithoutSavedColumnsShowsTheDatasColumns(code As String, column As String)
-        Exec("UPDATE AP_tblGridColu SET GridID = CONCAT('T', GridID) WHERE GridID LIKE '" & code & "%'")
-        JS_Funs.JS_GridInfoLoad()
-        Try
-            Dim screen As Form = Nothing
-            Assert.Null(Session.Thrown(Sub() screen = Session.Open(code)))
-            Session.Press(screen, "btnGrid")
-            Assert.NotNull(Session.Find(Of GridView)(screen, "dgbGrid").Columns(column))
-            screen.Close()
-        Finally
-            Exec("UPDATE AP_tblGridColu SET GridID = SUBSTRING(GridID, 2) WHERE GridID LIKE 'T" & code & "%'")
-            JS_Funs.JS_GridInfoLoad()
-        End Try
+        Session.GridWithoutSavedColumns(code, Sub(grid) Assert.NotNull(grid.Columns(column)))
     End Sub
 End Class

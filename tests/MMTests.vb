@@ -664,19 +664,7 @@ Public Class MMTests
     <InlineData("MM71")> <InlineData("MM76")> <InlineData("MM81")> <InlineData("MM82")> <InlineData("MM83")> <InlineData("MM84")>
     <InlineData("MM85")> <InlineData("MM86")> <InlineData("MM87")> <InlineData("MM88")> <InlineData("MM89")>
     Public Sub Reports_WithoutSavedColumnsShowTheDatasColumns(code As String, Optional view As String = "dgbGrid")
-        Exec("UPDATE AP_tblGridColu SET GridID = 'T150' WHERE GridID = '" & code & "'")
-        JS_dtGridColu = Nothing
-        Try
-            Dim screen As Form = Nothing
-            Assert.Null(Session.Thrown(Sub() screen = Session.Open(code)))
-            Session.Press(screen, "btnGrid")
-            Dim grid = Session.Find(Of GridView)(screen, view)
-            Assert.Contains(grid.Columns.Cast(Of DevExpress.XtraGrid.Columns.GridColumn), Function(c) CType(grid.DataSource, DataTable).Columns.Contains(c.FieldName))
-            screen.Close()
-        Finally
-            Exec("UPDATE AP_tblGridColu SET GridID = '" & code & "' WHERE GridID = 'T150'")
-            JS_dtGridColu = Nothing
-        End Try
+        Session.GridWithoutSavedColumns(code, Sub(grid) Assert.Contains(grid.Columns.Cast(Of DevExpress.XtraGrid.Columns.GridColumn), Function(c) CType(grid.DataSource, DataTable).Columns.Contains(c.FieldName)), grid:=view)
     End Sub
 
     ' MN's tools: the material page's Tool button shows them, and the tree's approval approves every version of the product.

@@ -479,17 +479,6 @@ Public Class MZTests
     <InlineData("MZ61")>
     <InlineData("MZ62")>
     Public Sub Reports_WithoutSavedColumnsShowTheDatasColumns(code As String)
-        Exec("UPDATE AP_tblGridColu SET GridID = '" & code & "T9Z' WHERE GridID = '" & code & "'")
-        JS_dtGridColu = Nothing
-        Try
-            Dim screen As Form = Nothing
-            Assert.Null(Session.Thrown(Sub() screen = Session.Open(code)))
-            Session.Press(screen, "btnGrid")
-            Assert.True(Session.Find(Of GridView)(screen, "dgbGrid").Columns.Count > 0)
-            screen.Close()
-        Finally
-            Exec("UPDATE AP_tblGridColu SET GridID = '" & code & "' WHERE GridID = '" & code & "T9Z'")
-            JS_dtGridColu = Nothing
-        End Try
+        Session.GridWithoutSavedColumns(code, Sub(grid) Assert.True(grid.Columns.Count > 0))
     End Sub
 End Class

@@ -451,18 +451,7 @@ Public Class PMTests
     <InlineData("PM85", "QtyUM1POM")>
     <InlineData("PM89", "iDelivery")>
     Public Sub Reports_WithoutSavedColumnsShowTheDatasColumns(code As String, column As String)
-        Exec("UPDATE AP_tblGridColu SET GridID = '" & code & "T7' WHERE GridID = '" & code & "'")
-        JS_dtGridColu = Nothing
-        Try
-            Dim screen As Form = Nothing
-            Assert.Null(Session.Thrown(Sub() screen = Session.Open(code)))
-            Session.Press(screen, "btnGrid")
-            Assert.NotNull(Session.Find(Of GridView)(screen, "dgbGrid").Columns(column))
-            screen.Close()
-        Finally
-            Exec("UPDATE AP_tblGridColu SET GridID = '" & code & "' WHERE GridID = '" & code & "T7'")
-            JS_dtGridColu = Nothing
-        End Try
+        Session.GridWithoutSavedColumns(code, Sub(grid) Assert.NotNull(grid.Columns(column)))
     End Sub
 
     ' PM56's Pivot reads the period's lines that its procedure keeps for it: the receipt of 5 and the return of 2, signed.

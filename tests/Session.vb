@@ -105,4 +105,28 @@ Public Class Session
         timer.Start()
         Return timer
     End Function
+
+    ''' <summary>
+    ''' Opens a report as the user does with the saved columns of its grid's layouts (those whose GridID begins with layout,
+    ''' the code by default) moved aside, fills its boxes (fill), presses Grid and hands the grid to check; the columns are
+    ''' put back after.
+    ''' </summary>
+    Public Shared Sub GridWithoutSavedColumns(code As String, check As Action(Of DevExpress.XtraGrid.Views.Grid.GridView), Optional layout As String = Nothing,
+                                              Optional grid As String = "dgbGrid", Optional fill As Action(Of Form) = Nothing)
+        Dim move = Sub(sql As String)
+                       JS_SVR.SqlCmdType = CommandType.Text : JS_SVR.SqlText = sql : JS_SVR.SqlParaClear() : JS_SVR.ExecNonTrans()
+                       JS_Funs.JS_GridInfoLoad()
+                   End Sub
+        layout = If(layout, code)
+        move("UPDATE AP_tblGridColu SET GridID = CONCAT('T', GridID) WHERE GridID LIKE '" & layout & "%'")
+        Try
+            Dim screen As Form = Nothing
+            Assert.Null(Thrown(Sub() screen = Open(code)))
+            If fill IsNot Nothing Then fill(screen)
+            Press(screen, "btnGrid")
+            check(Find(Of DevExpress.XtraGrid.Views.Grid.GridView)(screen, grid))
+        Finally
+            move("UPDATE AP_tblGridColu SET GridID = SUBSTRING(GridID, 2) WHERE GridID LIKE 'T" & layout & "%'")
+        End Try
+    End Sub
 End Class
