@@ -204,6 +204,31 @@ Public Class LibsTests
         Assert.Equal("Năm đồng.", word.ToWord())
     End Sub
 
+    ' A combo cell the user empties holds no value (DBNull): the save's ErrorReset writes the shown text, "", and GJ saves.
+    <Fact>
+    Public Sub ErrorReset_AnEmptiedComboCellTakesItsShownTextAndTheEntrySaves()
+        Exec("INSERT IGNORE INTO CL_tblAccountList (AccountID, AccountName1, iAccount) VALUES ('TLJ1', 'Nợ thử', 9), ('TLJ2', 'Có thử', 9)")
+        JS_dtAcct = Nothing
+        Exec("DELETE d FROM GA_tblEntryDetail d JOIN GA_tblEntry e ON e.MRowID = d.MRowID WHERE e.Memo1 = 'Công trình xóa'")
+        Exec("DELETE FROM GA_tblEntry WHERE Memo1 = 'Công trình xóa'")
+        Dim screen = Session.Open("GJ")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "txtMemo1", "Công trình xóa")
+        Session.Find(Of JS_GridControl)(screen, "dgcDetail").SetFocus()
+        Dim lines = Session.Find(Of GridView)(screen, "dgvDetail")
+        lines.SetRowCellValue(0, "AccountID", "TLJ1") : lines.SetRowCellValue(0, "Debit", 100) : lines.SetRowCellValue(0, "ProjID", Nothing)
+        lines.SetRowCellValue(1, "AccountID", "TLJ2") : lines.SetRowCellValue(1, "Credit", 100)
+        Using Session.Answer(DialogResult.Cancel)
+            Session.Press(screen, "btnSave")
+        End Using
+        With JS_SVR
+            .SqlCmdType = CommandType.Text
+            .SqlText = "SELECT d.AccountID FROM GA_tblEntryDetail d JOIN GA_tblEntry e ON e.MRowID = d.MRowID WHERE e.Memo1 = 'Công trình xóa' AND d.ProjID = '' ORDER BY d.AccountID"
+            .SqlParaClear()
+            Assert.Equal({"TLJ1", "TLJ2"}, .ReturnDataTable().Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0))).ToArray())
+        End With
+    End Sub
+
     Private Shared Sub Focus(screen As Form, field As String, value As String)
         Dim list = Session.Find(Of GridView)(screen, "dgvList")
         list.FocusedRowHandle = RowOf(list, field, value)

@@ -69,7 +69,7 @@ Public Class JS_GridBand
             If r Is Nothing Then Continue For
             r.ClearErrors()
             For Each c As DevExpress.XtraGrid.Columns.GridColumn In Columns
-                If (TypeOf c.ColumnEdit Is JS_ComboX OrElse TypeOf c.ColumnEdit Is JS_SearchX) AndAlso r(c.FieldName) <> GetRowCellDisplayText(n, c.Name) Then
+                If (TypeOf c.ColumnEdit Is JS_ComboX OrElse TypeOf c.ColumnEdit Is JS_SearchX) AndAlso (IsDBNull(r(c.FieldName)) OrElse r(c.FieldName) <> GetRowCellDisplayText(n, c.Name)) Then
                     r(c.FieldName) = GetRowCellDisplayText(n, c.Name)
                 End If
             Next

@@ -71,7 +71,7 @@ Imports DevExpress.XtraEditors.Controls
                 ' only in case count as equal and are left alone.
                 If (TypeOf c.ColumnEdit Is JS_ComboX _
                     OrElse TypeOf c.ColumnEdit Is JS_SearchX) _
-                    AndAlso r(c.FieldName) <> Me.GetRowCellDisplayText(n, c.Name) Then
+                    AndAlso (IsDBNull(r(c.FieldName)) OrElse r(c.FieldName) <> Me.GetRowCellDisplayText(n, c.Name)) Then
                     r(c.FieldName) = Me.GetRowCellDisplayText(n, c.Name)
                 End If
             Next
