@@ -328,6 +328,52 @@ Public Class QCTests
     End Sub
 
     <Fact>
+    Public Sub Check_ClearedQuantityCellsCountAsNoneAndTheSlipSaves()
+        Dim screen = OnOrder()
+        Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
+        lines.SetRowCellValue(0, "QtyUM1CK", 20D)
+        lines.SetRowCellValue(1, "QtyUM1CK", 10D)
+        lines.SetRowCellValue(0, "QtyUM1ER", Nothing)
+        lines.SetRowCellValue(1, "QtyUM1DM", Nothing)
+        Session.Press(screen, "btnSave")
+        Assert.Equal(1, CInt(screen.iStatus))
+        Dim number = Session.Find(Of Control)(screen, "txtCheckID").Text
+        Assert.Equal({"Q9I1 0.0000 20.0000 100.0000", "Q9I2 0.0000 10.0000 0.0000"}, Rows("SELECT i.ItemID, i.QtyUM1ER, i.QtyUM1OK, i.QtyUM1DM FROM QC_tblCheckItem i JOIN QC_tblCheck c ON c.MRowID = i.MRowID WHERE c.CheckID = '" & number & "' ORDER BY i.iRow"))
+    End Sub
+
+    <Fact>
+    Public Sub Check_AppendingFromThePickerKeepsTheLinesAndDefectsAlreadyEntered()
+        Parents()
+        Dim screen = Session.Open("QC")
+        Session.Press(screen, "btnAdd")
+        Session.Enter(screen, "cmbTransRS", "SO")
+        Session.Enter(screen, "cmbObjectID", "Q9O")
+        Dim box = Session.Find(Of DevExpress.XtraEditors.ButtonEdit)(screen, "txtEntryID")
+        Dim pick = Sub(item As String, append As Boolean)
+                       OnDialog(Of Welvotro.QC.QC_frmCheckGSO)(Sub(f)
+                                                                   Dim list = Session.Find(Of GridView)(f, "dgvList")
+                                                                   list.SelectRow(RowOf(list, "OrderID", "Q9-DH1"))
+                                                                   Session.Press(f, "btnGrid")
+                                                                   Dim items = Session.Find(Of GridView)(f, "dgvItem")
+                                                                   items.SelectRow(RowOf(items, "ItemID", item))
+                                                                   If append Then Session.Find(Of JS_Button)(f, "btnPivot").MenuStrip.Items("mnuAppend").PerformClick() Else Session.Press(f, "btnPivot")
+                                                               End Sub, Sub() box.PerformClick(box.Properties.Buttons(0)))
+                   End Sub
+        pick("Q9I1", False)
+        Dim lines = Session.Find(Of GridView)(screen, "dgvItem")
+        lines.SetRowCellValue(0, "QtyUM1CK", 20D)
+        lines.SetRowCellValue(0, "QtyUM1ER", 5D)
+        Dim tabs = Session.Find(Of DevExpress.XtraTab.XtraTabControl)(screen, "tabDetail")
+        tabs.GetType().GetMethod("RaiseHeaderButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(tabs, {tabs.CustomHeaderButtons.Cast(Of Object).Single(Function(b) "Detail".Equals(CObj(b).Tag))})
+        Session.Find(Of GridView)(screen, "dgvDetail").SetRowCellValue(0, "ErrorID", "Q9E")
+        pick("Q9I2", True)
+        lines = Session.Find(Of GridView)(screen, "dgvItem")
+        Assert.Equal(2, lines.RowCount)
+        Assert.Equal(5D, CDec(lines.GetRowCellValue(RowOf(lines, "ItemID", "Q9I1"), "QtyUM1ER")))
+        Assert.Equal("Q9E", Session.Find(Of GridView)(screen, "dgvDetail").GetRowCellValue(0, "ErrorID"))
+    End Sub
+
+    <Fact>
     Public Sub Check_AddingADefectCodeFromItsComboOpensTheDefectList()
         Dim combo As Object = Session.Find(Of GridView)(Session.Open("QC"), "dgvDetail").Columns("ErrorID").ColumnEdit
         OnDialog(Of JS_Form)(Sub(f) Assert.IsType(Of Welvotro.QC.QC_frmErrorList)(f),

@@ -275,7 +275,7 @@ Public Class QC_clsCheck
         End With
     End Function
 
-    Public Sub ItemGet()
+    Public Sub ItemGet(IsAppend As Boolean)
         ListWrite()
         Dim rowM As DataRow = ListPosition()
         With JS_SVR
@@ -299,7 +299,11 @@ Public Class QC_clsCheck
             End Select
             .SqlParaAdd("@SessionID", SessionID)
             .SqlParaAdd("@IsLoad", 1)
-            ItemData = .ReturnDataTable
+            If IsAppend Then
+                ItemData.Merge(.ReturnDataTable, True, MissingSchemaAction.Ignore)
+            Else
+                ItemData = .ReturnDataTable
+            End If
         End With
     End Sub
 

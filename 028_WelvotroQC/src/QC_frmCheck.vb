@@ -372,6 +372,8 @@ Public Class QC_frmCheck
         List.ItemData.AcceptChanges()
         For Each RowItem In List.ItemData.Rows
             RowItem.ClearErrors()
+            ' A cleared quantity cell counts as 0, as the saved line takes it.
+            JS_FixNull(RowItem)
             ' Every check runs, so one row can carry several column errors. The rules are: RS > 0,
             ' CK > 0, CK <= RS, ER <= CK, OK <= CK, PS <= RS, DM <= RS. Example: RS=100, CK=10,
             ' ER=2, OK=8, PS=95 passes, but CK=120 fails against RS=100.
@@ -429,6 +431,8 @@ Public Class QC_frmCheck
                     ' therefore don't start another pass. QtyUM1DM is not in the list, so editing
                     ' it triggers no recalculation.
                     If .IsCalculating Then Exit Sub
+                    ' A cleared quantity cell counts as 0 in the calculation.
+                    JS_FixNull(RowItem)
                     .CalcQty(RowItem, e.Column.Name)
                 End With
         End Select
@@ -927,11 +931,11 @@ Public Class QC_frmCheck
     End Sub
     Private Sub Entry_Load(ByVal IsAppend As Boolean)
         JS_WaitFormShow()
-        ' Items are taken from the chosen source. Defect rows are always cleared because they were
-        ' entered against the previous items.
+        ' Items are taken from the chosen source, added to the current ones when appending. On a
+        ' replace the defect rows are cleared because they were entered against the previous items.
         List.ListGet(txtEntryID.Text)
-        List.ItemGet()
-        List.DetailData.Rows.Clear()
+        List.ItemGet(IsAppend)
+        If Not IsAppend Then List.DetailData.Rows.Clear()
         dgcItem.DataSource = List.ItemData
         dgcDetail.DataSource = List.DetailData
         flpTools.HidePopup()
