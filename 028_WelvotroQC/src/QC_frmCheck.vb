@@ -926,7 +926,7 @@ Public Class QC_frmCheck
         flpTools.Options.CloseOnOuterClick = False
         ' The typed entry ID is passed as the session key for the load below.
         List.SessionID = txtEntryID.Text
-        Entry_Load(True)
+        Entry_Load(False)
         flpTools.Options.CloseOnOuterClick = True
     End Sub
     Private Sub Entry_Load(ByVal IsAppend As Boolean)
